@@ -106,7 +106,7 @@ Partial Public Class clStampaInterventoSuperbonus
         Dim DifferenzaPerc As String = String.Empty
 
         'lettura della u.m. dei combustibili
-        pUM_Biomassa_solida = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.LEGNA)
+        pUM_Biomassa_solida = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Biomassa_solida)
         ' Each fuel label takes its unit from the fuel's category. These fields are read only when
         ' the row labels below are built.
         pUM_EnergiaElettrica = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
@@ -116,9 +116,9 @@ Partial Public Class clStampaInterventoSuperbonus
         pUM_OlioComb = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE)
         pUM_Teleriscaldamento = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO)
         pUM_Teleraffrescamento = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO)
-        pUM_Carbone = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.CARBONEfossile)
-        pUM_Rifiuti_solidi_urbani = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.RifiutoSolidoUrbano)
-        pUM_Biomassa_liquida_o_gassosa = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Biomasse_liquide_gassose)
+        pUM_Carbone = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Carbone)
+        pUM_Rifiuti_solidi_urbani = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani)
+        pUM_Biomassa_liquida_o_gassosa = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
 
         'SERVE LO SPAZIO VUOTO PER FAR RIMANERE IL BLOCCO DEL TIPO STEP1
         If pScenarioSelezionatoDallUtente.Consumo_BiomassaSolida1 > 0 OrElse pScenarioSelezionatoDallUtente.Consumo_BiomassaSolida2 > 0 Then
@@ -298,10 +298,10 @@ Partial Public Class clStampaInterventoSuperbonus
                 ' Opaque section: envelope and closure substitutions, windows excluded. Both loops
                 ' of this block use the same filter, so the opaco and opaco2 rows pair up one to
                 ' one in the same order.
-                If (sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO OrElse sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO_CHIUSURE) AndAlso sost.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA Then
+                If (sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE) AndAlso sost.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     ' A closure with IdDopo 0 has no replacement. It is printed as removed, with
                     ' the old description in brackets.
-                    If sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CHIUSURA AndAlso sost.IdDopo = 0 Then
+                    If sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE AndAlso sost.IdDopo = 0 Then
                         ds.Tables("opaco").Rows.Add(sost.TestoSostituzione, sost.DescPrima, "[" & sost.DescPrima & "] Eliminato")
                     Else
                         ds.Tables("opaco").Rows.Add(sost.TestoSostituzione, sost.DescPrima, sost.DescDopo)
@@ -323,8 +323,8 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("opaco2", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If (sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO OrElse sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO_CHIUSURE) AndAlso sost.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA Then
-                    If sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CHIUSURA AndAlso sost.IdDopo = 0 Then
+                If (sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE) AndAlso sost.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
+                    If sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE AndAlso sost.IdDopo = 0 Then
                         ds.Tables("opaco2").Rows.Add("[" & sost.DescPrima & "] Eliminato", sost.Area.ToString("N2"), sost.Uprima.ToString("N2"), sost.Udopo.ToString("N2"), sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"))
                     Else
                         ds.Tables("opaco2").Rows.Add(sost.DescDopo, sost.Area.ToString("N2"), sost.Uprima.ToString("N2"), sost.Udopo.ToString("N2"), sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"))
@@ -349,7 +349,7 @@ Partial Public Class clStampaInterventoSuperbonus
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
                 ' Windows are the INVOLUCRO substitutions on FINESTRA structures. Both loops of
                 ' this block use the same filter, so the fin and fin2 rows pair up one to one.
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO AndAlso sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     ds.Tables("fin").Rows.Add(sost.TestoSostituzione, sost.DescPrima, sost.DescDopo)
                 End If
             Next
@@ -368,7 +368,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("fin2", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO AndAlso sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     ds.Tables("fin2").Rows.Add(sost.DescDopo, sost.Area.ToString("N2"), sost.Uprima.ToString("N2"), sost.Udopo.ToString("N2"), sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"))
                 End If
             Next
@@ -398,7 +398,7 @@ Partial Public Class clStampaInterventoSuperbonus
             Dim DizionarioSchermature As Dictionary(Of String, Certificazione.SostituzioneSchermatura) = Nothing 'String è il GUID della finestra e il valore è la schermatura che riguarda quella finestra
             ' qui ho il risultato della modifica alle schermature
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO_SCHERMI Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
                     'So che è uno schermo solare delle finestre e ho il dictionary sostituzioni della schermature interessate
                     If DizionarioSchermature Is Nothing Then
                         DizionarioSchermature = New Dictionary(Of String, Certificazione.SostituzioneSchermatura)()
@@ -407,7 +407,7 @@ Partial Public Class clStampaInterventoSuperbonus
                     ' is a window GUID taken from sost.Estensione. The ContainsKey checks keep the
                     ' first substitution found for each key, so a later one on the same window, or
                     ' a second whole-project one, is ignored here.
-                    If sost.EstensioneIntervento = Certificazione.Sostituzione.E_AZIONE_INTERVENTO.INTERO_PROGETTO Then
+                    If sost.EstensioneIntervento = Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                         'per l'intero progetto la chiave è vuota
                         If Not DizionarioSchermature.ContainsKey(String.Empty) Then
                             DizionarioSchermature.Add(String.Empty, sost.Schermatura)
@@ -433,7 +433,7 @@ Partial Public Class clStampaInterventoSuperbonus
                 Dim _collFinestre As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
                 ' The windows are reloaded from the project database, so the Before columns show
                 ' the screen stored in the project. Rows follow the TIPOLOGIA ordering.
-                _collFinestre.RetrieveFromDB(pNomeDB, pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.TIPOLOGIA, String.Empty, False, False)
+                _collFinestre.RetrieveFromDB(pNomeDB, pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.codice_asc, String.Empty, False, False)
                 For Each _f As Archivi.Elementi.Finestra In _collFinestre
                     ' A window is listed when a screen applies to the whole project or to its own
                     ' GUID. The GUID test comes first below, so a screen set on a single window or
@@ -484,7 +484,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("schermatura2", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO_SCHERMI Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
                     ' One row per screen substitution, not per window, carrying its cost. The two
                     ' strings are set again from each substitution.
                     settaSchermature(strSchermatura, strPosizione, sost.Schermatura)
@@ -508,14 +508,14 @@ Partial Public Class clStampaInterventoSuperbonus
             Dim DizionarioPellicole As Dictionary(Of String, Certificazione.ApplicazionePellicola) = Nothing 'String è il GUID della finestra e il valore è la pellicola che riguarda quella finestra
             ' qui ho il risultato della modifica alle pellicole
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO_VETROCAMERA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE Then
                     If DizionarioPellicole Is Nothing Then
                         'creo il Dictionary, ma se non me lo chiedono non lo istanzio neanche
                         DizionarioPellicole = New Dictionary(Of String, Certificazione.ApplicazionePellicola)()
                     End If
                     ' Same key scheme as the screens: empty key for the whole project, window
                     ' GUIDs otherwise, and only the first substitution per key is kept.
-                    If sost.EstensioneIntervento = Certificazione.Sostituzione.E_AZIONE_INTERVENTO.INTERO_PROGETTO Then
+                    If sost.EstensioneIntervento = Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                         'gestisco questo caso in maniera spicciola, tanto mi prendo tutta la collezione di finestre dell'intero progetto
                         'come se fosse un elemento selezionato per estensione e per la chiave INTERO_PROGETTO vuota
                         If Not DizionarioPellicole.ContainsKey(String.Empty) Then
@@ -541,7 +541,7 @@ Partial Public Class clStampaInterventoSuperbonus
                 Dim tmpsrt As String = String.Empty
                 'Per prima cosa mi prendo le finestre in interno progetto
                 Dim _collFinestreInterno As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
-                _collFinestreInterno.RetrieveFromDB(pNomeDB, pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.TIPOLOGIA, sEmpty, False, False)
+                _collFinestreInterno.RetrieveFromDB(pNomeDB, pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.codice_asc, sEmpty, False, False)
                 For Each _f As Archivi.Elementi.Finestra In _collFinestreInterno
                     If DizionarioPellicole.ContainsKey(String.Empty) OrElse DizionarioPellicole.ContainsKey(_f.GUID) Then
                         ' A film set on this window's GUID wins over a whole-project film, as with
@@ -576,7 +576,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("pellicole2", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INVOLUCRO_VETROCAMERA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE Then
                     ds.Tables("pellicole2").Rows.Add(sost.TestoSostituzione, sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"))
                 End If
             Next
@@ -631,7 +631,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ' the 26th substitution the next character is no longer a letter.
             Dim indice As Char = "a"c
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     Dim CenVecchia As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire)
                     ' Each plant's generators are loaded before generatori_XML is read below.
                     CenVecchia.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
@@ -663,11 +663,11 @@ Partial Public Class clStampaInterventoSuperbonus
                                     For Each Sistema_impiantistico_H As Archivi.cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                                         If Sistema_impiantistico_H.GUID = Centrale_termica.GUID_SI_H Then
                                             Select Case Sistema_impiantistico_H.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     tipo_Caldaia = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     tipo_Caldaia = "Acqua"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaIonFired
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     tipo_Caldaia = "Diretto"
                                             End Select
                                             Exit For  'esco dal ciclo dei sistemi
@@ -691,11 +691,11 @@ Partial Public Class clStampaInterventoSuperbonus
                                     For Each Sistema_impiantistico_H As Archivi.cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                                         If Sistema_impiantistico_H.GUID = Centrale_termica.GUID_SI_H Then
                                             Select Case Sistema_impiantistico_H.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     tipo_Caldaia = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     tipo_Caldaia = "Acqua"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaIonFired
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     tipo_Caldaia = "Diretto"
                                             End Select
                                             Exit For  'esco dal ciclo dei sistemi
@@ -739,7 +739,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("Termreg", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.TERMOREGOLAZIONE_SISTEMA_IMPIANTISTICO Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE Then
                     ds.Tables("Termreg").Rows.Add(sost.TestoSostituzione, sost.Descrizione)
                 End If
             Next
@@ -765,7 +765,7 @@ Partial Public Class clStampaInterventoSuperbonus
             Dim strCaratteristicheRegolazione As String = String.Empty
             'INSERISCO UNA RIGA PER OGNI SOSTITUZIONE
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.TERMOREGOLAZIONE_SISTEMA_IMPIANTISTICO Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE Then
                     'carico le valvole, dalle valvole ricavo la descrizione della regolazione
                     ValvoleInStampa.Carica(sost.fileValvoleRegolazione)
                     ' Codes outside the listed cases leave the text of the previous substitution,
@@ -810,7 +810,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("pompe_circ", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPA_CIRCOLAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
                     ds.Tables("pompe_circ").Rows.Add(sost.TestoSostituzione, sost.DescPrima)
                 End If
             Next
@@ -830,7 +830,7 @@ Partial Public Class clStampaInterventoSuperbonus
             'INSERISCO UNA RIGA DI POMPE PER OGNI SOSTITUZIONE
             Dim strFunzionamento_pompe_circ As String = String.Empty
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPA_CIRCOLAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
                     ' Codes other than 0 or 1 keep the previous row's text.
                     Select Case sost.Ausiliari_Funzionamento
                         Case 0
@@ -874,7 +874,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("UTA_risc", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA Then
                     Dim UTAvecchia As cl_UTA = ClGlobal.edificio.UTA.Find(sost.GUIDCentraleDaSostuire)
                     ' Only AHUs whose old unit serves heating are listed here. Those serving
                     ' cooling are listed under interventi(11), so one substitution can appear in
@@ -910,7 +910,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("contab", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CONTABILIZZAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE Then
                     ds.Tables("contab").Rows.Add(sost.TestoSostituzione, "Descrizione", sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"))
                 End If
             Next
@@ -924,7 +924,7 @@ Partial Public Class clStampaInterventoSuperbonus
                 ' Same generator substitutions as in the heating section, filtered on Serve_C
                 ' instead. Here the three groups are merged inside the loop, one set of calls per
                 ' qualifying substitution, and no letter links them.
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     Dim CenVecchia As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire)
                     CenVecchia.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
                     If Not CenVecchia.Serve_C Then Continue For
@@ -968,11 +968,11 @@ Partial Public Class clStampaInterventoSuperbonus
                                     For Each Sistema_impiantistico_C As Archivi.cl_SistemaImpiantistico_C In ClGlobal.edificio.SistemiImpiantistici_C
                                         If Sistema_impiantistico_C.GUID = Centrale_termica.GUID_SI_C Then
                                             Select Case Sistema_impiantistico_C.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     tipo_Caldaia = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     tipo_Caldaia = "Acqua"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaIonFired
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     tipo_Caldaia = "Diretto"
                                             End Select
                                             Exit For  'esco dal ciclo dei sistemi
@@ -1010,11 +1010,11 @@ Partial Public Class clStampaInterventoSuperbonus
                                     For Each Sistema_impiantistico_C As Archivi.cl_SistemaImpiantistico_C In ClGlobal.edificio.SistemiImpiantistici_C
                                         If Sistema_impiantistico_C.GUID = Centrale_termica.GUID_SI_C Then
                                             Select Case Sistema_impiantistico_C.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     tipo_Caldaia = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     tipo_Caldaia = "Acqua"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SistemaIonFired
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     tipo_Caldaia = "Diretto"
                                             End Select
                                             Exit For  'esco dal ciclo dei sistemi
@@ -1045,7 +1045,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("pompe_circ", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPA_CIRCOLAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
                     ds.Tables("pompe_circ").Rows.Add(sost.TestoSostituzione, sost.DescPrima)
                 End If
             Next
@@ -1065,7 +1065,7 @@ Partial Public Class clStampaInterventoSuperbonus
             'INSERISCO UNA RIGA DI POMPE PER OGNI SOSTITUZIONE
             Dim strFunzionamento_pompe_circ As String = String.Empty
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPA_CIRCOLAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
                     Select Case sost.Ausiliari_Funzionamento
                         Case 0
                             strFunzionamento_pompe_circ = "Funzionamento continuo a portata costante"
@@ -1108,7 +1108,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("UTA_raff", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA Then
                     Dim UTAvecchia As cl_UTA = ClGlobal.edificio.UTA.Find(sost.GUIDCentraleDaSostuire)
                     ' Only AHUs whose old unit serves cooling are listed here.
                     If Not UTAvecchia.Serve_C Then Continue For
@@ -1149,7 +1149,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("gVMC", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VENTILAZIONE_MECCANICA Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA Then
                     Dim ventilazione_parametro As New Archivi.Edificio.clLocale_Ventilazione_Collezione_Servizio(False)
                     ' Flows are stored in m³/s. When mch is set they are multiplied by 3600 and
                     ' labelled m³/h, so 0.05 m³/s becomes 180 m³/h. Value and unit are chosen by
@@ -1182,7 +1182,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("gILL", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ILLUMINAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING Then
                     ' The relamping flags print "X" when set and a space otherwise, so the cell is
                     ' never empty.
                     ds.Tables("gILL").Rows.Add(sost.TestoSostituzione, IIf(sost.Relamping_Interno, "X", " "), cl_INPUT_Illuminazione.SISTEMA_CONTROLLO_LUCE_ARTIFICIALE_Da_Enum_a_String(sost.Relamping_SistemaControllo_IlluminazioneArtificiale_Interno), cl_INPUT_Illuminazione.TIPO_SISTEMA_CONTROLLO_PRESENZA_Da_Enum_a_String(sost.Relamping_SistemaControlloPresenza_Interno), IIf(sost.Relamping_Esterno, "X", " "), sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"))
@@ -1201,7 +1201,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("Ill_int", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ILLUMINAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING Then
                     ds.Tables("Ill_int").Rows.Add(tipoLampadaDaIndiceAString(sost.Relamping_Interno_StatoDiFatto), sost.Relamping_Interno_Efficienza_Prima.ToString("N2"), tipoLampadaDaIndiceAString(sost.Relamping_Interno_New), sost.Relamping_Interno_Efficienza_Dopo.ToString("N2"))
                 End If
             Next
@@ -1218,7 +1218,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("Ill_ext", String.Empty)
             myList.Add(tmp1)
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ILLUMINAZIONE Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING Then
                     ds.Tables("Ill_ext").Rows.Add(tipoLampadaDaIndiceAString(sost.Relamping_Esterno_StatoDiFatto), sost.Relamping_Esterno_Efficienza_Prima.ToString("N2"), tipoLampadaDaIndiceAString(sost.Relamping_Esterno_New), sost.Relamping_Esterno_Efficienza_Dopo.ToString("N2"))
                 End If
             Next
@@ -1260,7 +1260,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
             'TESTO DEL PRIMO ELEMENTO
             For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                     'trovo il primo elemento e imposto le righe di ds
                     'carico anche l'immagine
                     Dim Immagine_String As String = BACS_Immagini.OUTPUT_nomefileImmagine_TabellaEfficienza(ClGlobal.folderTemp)
@@ -1332,7 +1332,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ' the table stays empty and its group is removed.
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
                 For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                         'trovo il primo elemento e imposto le righe di ds
                         TextValues = clStampaBACS.GetValuesBACS_H(sost.BACS).ToArray
                         ' Rows.Add with an array fills the columns by position, so the BACS getter
@@ -1361,7 +1361,7 @@ Partial Public Class clStampaInterventoSuperbonus
             myList.Add(tmp1)
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013) Then
                 For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                         'trovo il primo elemento e imposto le righe di ds
                         TextValues = clStampaBACS.GetValuesBACS_W(sost.BACS).ToArray
                         ds.Tables("CancBACS_W").Rows.Add(TextValues)
@@ -1400,7 +1400,7 @@ Partial Public Class clStampaInterventoSuperbonus
             myList.Add(tmp1)
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013) Then
                 For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                         'trovo il primo elemento e imposto le righe di ds
                         TextValues = clStampaBACS.GetValuesBACS_C(sost.BACS).ToArray
                         ds.Tables("CancBACS_C").Rows.Add(TextValues)
@@ -1438,7 +1438,7 @@ Partial Public Class clStampaInterventoSuperbonus
             myList.Add(tmp1)
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013) Then
                 For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                         'trovo il primo elemento e imposto le righe di ds
                         TextValues = clStampaBACS.GetValuesBACS_V(sost.BACS).ToArray
                         ds.Tables("CancBACS_V").Rows.Add(TextValues)
@@ -1460,7 +1460,7 @@ Partial Public Class clStampaInterventoSuperbonus
             myList.Add(tmp1)
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) Then
                 For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                         'trovo il primo elemento e imposto le righe di ds
                         TextValues = clStampaBACS.GetValuesBACS_L(sost.BACS).ToArray
                         ds.Tables("CancBACS_L").Rows.Add(TextValues)
@@ -1482,7 +1482,7 @@ Partial Public Class clStampaInterventoSuperbonus
             If ((pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013)) OrElse
                ((pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) Or (pDiagnosi Is Nothing AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013)) Then
                 For Each sost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                         'trovo il primo elemento e imposto le righe di ds
                         TextValues = clStampaBACS.GetValuesBACS_Fin(sost.BACS).ToArray
                         ds.Tables("CancBACS_scherm").Rows.Add(TextValues)
@@ -1507,7 +1507,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("Colonnine", String.Empty)
             myList.Add(tmp1)
             For Each sostituzione As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.COLONNINE_FV Then
+                If sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA Then
                     ds.Tables("Colonnine").Rows.Add(sostituzione.NumeroColonnine, sostituzione.CostoIntervento.CostoUnitario.ToString("N2"), sostituzione.CostoIntervento.CostoAggiuntivo.ToString("N2"), sostituzione.CostoOutput.ToString("N2"))
                     ' Only the first charging-point substitution is printed; the same holds for
                     ' barriers below.
@@ -1530,7 +1530,7 @@ Partial Public Class clStampaInterventoSuperbonus
             tmp1 = New DictionaryEntry("Barriere", String.Empty)
             myList.Add(tmp1)
             For Each sostituzione As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BARRIERE Then
+                If sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE Then
                     ds.Tables("Barriere").Rows.Add(sostituzione.CostoIntervento.CostoUnitario.ToString("N2"), sostituzione.CostoIntervento.CostoAggiuntivo.ToString("N2"), sostituzione.CostoOutput.ToString("N2"))
                     Exit For
                 End If

@@ -87,7 +87,7 @@ Partial Class ctrDiagnosi
         '
         'gridDiagnosi
         '
-        Me.gridDiagnosi.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.BothDirections
+        Me.gridDiagnosi.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.gridDiagnosi.AllowDrop = True
         GridBaseStyle1.Name = "Standard"
         GridBaseStyle1.StyleInfo.Font.Facename = "Tahoma"
@@ -125,7 +125,7 @@ Partial Class ctrDiagnosi
         Me.gridDiagnosi.OptimizeInsertRemoveCells = True
         Me.gridDiagnosi.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.gridDiagnosi.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsString
-        Me.gridDiagnosi.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisibleAlways
+        Me.gridDiagnosi.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.ShowAlways
         Me.gridDiagnosi.SmartSizeBox = False
         Me.gridDiagnosi.ThemeName = "Office2007Silver"
         Me.gridDiagnosi.ThemesEnabled = True
@@ -141,7 +141,7 @@ Partial Class ctrDiagnosi
         '
         'gridCondominio
         '
-        Me.gridCondominio.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.BothDirections
+        Me.gridCondominio.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.gridCondominio.AllowDrop = True
         GridBaseStyle5.Name = "Standard"
         GridBaseStyle5.StyleInfo.Font.Facename = "Tahoma"
@@ -198,7 +198,7 @@ Partial Class ctrDiagnosi
         Me.gridCondominio.OptimizeInsertRemoveCells = True
         Me.gridCondominio.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.gridCondominio.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsString
-        Me.gridCondominio.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisibleAlways
+        Me.gridCondominio.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.ShowAlways
         Me.gridCondominio.SmartSizeBox = False
         Me.gridCondominio.ThemeName = "Office2007Silver"
         Me.gridCondominio.ThemesEnabled = True
@@ -313,7 +313,7 @@ Partial Class ctrDiagnosi
         '
         'gridComb1
         '
-        Me.gridComb1.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.BothDirections
+        Me.gridComb1.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.gridComb1.AllowDrop = True
         GridBaseStyle9.Name = "Standard"
         GridBaseStyle9.StyleInfo.Font.Facename = "Tahoma"
@@ -352,7 +352,7 @@ Partial Class ctrDiagnosi
         Me.gridComb1.RowCount = 7
         Me.gridComb1.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.gridComb1.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsString
-        Me.gridComb1.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisibleAlways
+        Me.gridComb1.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.ShowAlways
         Me.gridComb1.SmartSizeBox = False
         Me.gridComb1.ThemeName = "Office2007Silver"
         Me.gridComb1.ThemesEnabled = True
@@ -360,7 +360,7 @@ Partial Class ctrDiagnosi
         '
         'gridComb2
         '
-        Me.gridComb2.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.BothDirections
+        Me.gridComb2.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.gridComb2.AllowDrop = True
         GridBaseStyle13.Name = "Standard"
         GridBaseStyle13.StyleInfo.Font.Facename = "Tahoma"
@@ -399,7 +399,7 @@ Partial Class ctrDiagnosi
         Me.gridComb2.RowCount = 7
         Me.gridComb2.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.gridComb2.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsString
-        Me.gridComb2.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisibleAlways
+        Me.gridComb2.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.ShowAlways
         Me.gridComb2.SmartSizeBox = False
         Me.gridComb2.ThemeName = "Office2007Silver"
         Me.gridComb2.ThemesEnabled = True
@@ -407,7 +407,7 @@ Partial Class ctrDiagnosi
         '
         'gridComb3
         '
-        Me.gridComb3.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.BothDirections
+        Me.gridComb3.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.gridComb3.AllowDrop = True
         GridBaseStyle17.Name = "Standard"
         GridBaseStyle17.StyleInfo.Font.Facename = "Tahoma"
@@ -446,7 +446,7 @@ Partial Class ctrDiagnosi
         Me.gridComb3.RowCount = 7
         Me.gridComb3.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.gridComb3.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsString
-        Me.gridComb3.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisibleAlways
+        Me.gridComb3.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.ShowAlways
         Me.gridComb3.SmartSizeBox = False
         Me.gridComb3.ThemeName = "Office2007Silver"
         Me.gridComb3.ThemesEnabled = True

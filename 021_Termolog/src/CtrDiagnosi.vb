@@ -311,25 +311,25 @@ Public Class ctrDiagnosi
 
                 Select Case categoria
 
-                    Case clCombustibile.E_CATEGORIA.GasNaturale
+                    Case clCombustibile.E_CATEGORIA.Gas_naturale
                         categoria_str = My.Resources.Gas_naturale
                     Case clCombustibile.E_CATEGORIA.Gasolio
                         categoria_str = My.Resources.Gasolio
                     Case clCombustibile.E_CATEGORIA.GPL
                         categoria_str = My.Resources.GPL
-                    Case clCombustibile.E_CATEGORIA.OlioCombustibile
+                    Case clCombustibile.E_CATEGORIA.Olio_combustibile
                         categoria_str = My.Resources.Olio_Combustibile0
-                    Case clCombustibile.E_CATEGORIA.BiomassaSolida
+                    Case clCombustibile.E_CATEGORIA.Biomassa_solida
                         categoria_str = My.Resources.Biomassa_solida
-                    Case clCombustibile.E_CATEGORIA.Elettricità
+                    Case clCombustibile.E_CATEGORIA.Energia_elettrica
                         categoria_str = My.Resources.Energia_elettrica0
                     Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                         categoria_str = My.Resources.Teleriscaldamento
                     Case clCombustibile.E_CATEGORIA.Carbone
                         categoria_str = My.Resources.Carbone
-                    Case clCombustibile.E_CATEGORIA.BiomassaLiquidaOGassosa
+                    Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                         categoria_str = My.Resources.Biomassa_liquida_o_gassosa
-                    Case clCombustibile.E_CATEGORIA.RifiutiSolidiUrbani
+                    Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                         categoria_str = My.Resources.Rifiuti_solidi_urbani
                     Case clCombustibile.E_CATEGORIA.Teleraffrescamento
                         categoria_str = My.Resources.Teleraffrescamento
@@ -451,7 +451,7 @@ Public Class ctrDiagnosi
 
         Select Case fase
 
-            Case frmDiagnosi.E_FASE.STANDARD, frmDiagnosi.E_FASE.TAILORED
+            Case frmDiagnosi.E_FASE.STATO_DI_FATTO, frmDiagnosi.E_FASE.STATO_DI_FATTO_TAILORED
 
                 If guidEI = "" Then
                     ' For a phase whose value is 1, this gives Diagnosi_1.xml, or
@@ -482,7 +482,7 @@ Public Class ctrDiagnosi
 
         Select Case fase
 
-            Case frmDiagnosi.E_FASE.STANDARD, frmDiagnosi.E_FASE.TAILORED
+            Case frmDiagnosi.E_FASE.STATO_DI_FATTO, frmDiagnosi.E_FASE.STATO_DI_FATTO_TAILORED
 
                 If guidEI = "" Then
                     ' Same scheme with the kind first: Diagnosi_costi_1.xml, or

@@ -26,14 +26,14 @@ Partial Public Class ctrTabConfronta
             ' other type always stays valid.
             Sostituzione.SostituzioneValida = True
 
-            If Sostituzione.Tipo <> Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Chiusura AndAlso
-               Sostituzione.Tipo <> Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusuraConvertita Then
+            If Sostituzione.Tipo <> Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
+               Sostituzione.Tipo <> Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE Then
                 Continue For
             End If
 
             Select Case Sostituzione.TipoStruttura
 
-                Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.WINDOW
+                Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
                     struttPrima = prog.IstanzaProprieta.RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, Math.Abs(idPrima))
                     If struttPrima Is Nothing Then
@@ -51,37 +51,37 @@ Partial Public Class ctrTabConfronta
                         End If
                     End If
 
-                Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPAQUE,
-                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.GROUND,
-                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ROOF,
-                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARTITION_WALL,
-                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.INTERFAL_FLOOR
+                Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO,
+                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA,
+                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA,
+                         Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                     ' The sign of an opaque-structure id selects the archive and the magnitude is
                     ' the id. For example, idPrima = -12 looks up MUR_OSCURA 12, and idPrima = 12
                     ' looks up MUR 12.
-                    struttPrima = prog.IstanzaProprieta.RecuperaStruttura(IIf(idPrima > 0, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.MUR, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.MUR_OSCURA), Math.Abs(idPrima))
+                    struttPrima = prog.IstanzaProprieta.RecuperaStruttura(IIf(idPrima > 0, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA), Math.Abs(idPrima))
                     If struttPrima Is Nothing Then
                         Sostituzione.SostituzioneValida = False
                         Continue For
                     End If
 
                     If idDopo <> 0 Then
-                        struttPrima = prog.IstanzaProprieta.RecuperaStruttura(IIf(idDopo > 0, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.MUR, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.MUR_OSCURA), Math.Abs(idDopo))
+                        struttPrima = prog.IstanzaProprieta.RecuperaStruttura(IIf(idDopo > 0, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA), Math.Abs(idDopo))
                         If struttPrima Is Nothing Then
                             Sostituzione.SostituzioneValida = False
                             Continue For
                         End If
                     End If
 
-                Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPAQUE_FRAME
-                    struttPrima = prog.IstanzaProprieta.RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPAQUE_FRAME, Math.Abs(idPrima))
+                Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
+                    struttPrima = prog.IstanzaProprieta.RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Math.Abs(idPrima))
                     If struttPrima Is Nothing Then
                         Sostituzione.SostituzioneValida = False
                         Continue For
                     End If
 
                     If idDopo <> 0 Then
-                        struttPrima = prog.IstanzaProprieta.RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPAQUE_FRAME, Math.Abs(idDopo))
+                        struttPrima = prog.IstanzaProprieta.RecuperaStruttura(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Math.Abs(idDopo))
                         If struttPrima Is Nothing Then
                             Sostituzione.SostituzioneValida = False
                             Continue For
@@ -171,7 +171,7 @@ Partial Public Class ctrTabConfronta
         Dim listaInvertiti As List(Of Tuple(Of String, Single, Single, Integer, Integer, Integer))
 
         For nSost As Integer = 0 To pScenarioSelezionatoDallUtente.Sostituzioni.Count - 1
-            If pScenarioSelezionatoDallUtente.Sostituzioni(nSost).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Chiusura OrElse pScenarioSelezionatoDallUtente.Sostituzioni(nSost).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ChiusuraConvertita Then
+            If pScenarioSelezionatoDallUtente.Sostituzioni(nSost).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse pScenarioSelezionatoDallUtente.Sostituzioni(nSost).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE Then
 
                 ' The list is cleared before each call, so nothing carries over from the previous
                 ' replacement.

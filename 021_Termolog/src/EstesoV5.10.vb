@@ -43,16 +43,16 @@ Partial Public Class EstesoV5
             Dim cb As New TERMOLOG.Archivi.clCombustibile
             cb.readFromDB(nomeCombustibile, Nothing)
             Select Case cb.Categoria
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.RSU : Return 0 'Vecchi rifiuti
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS : Return 1 'Vettore termico (gas metano) (codice 1)
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani : Return 0 'Vecchi rifiuti
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale : Return 1 'Vettore termico (gas metano) (codice 1)
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL : Return 2 'GPL (codice 2)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.LegnaScaglie : Return 3 ' Legna  - Vettore termico (legna da ardere) (codice 3)
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida : Return 3 ' Legna  - Vettore termico (legna da ardere) (codice 3)
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Pellets : Return 5 'Pellet (codice 11)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BioliquidoGas : Return 6 'Biocombustibile liquido (codice 12)
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa : Return 6 'Biocombustibile liquido (codice 12)
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleriscaldamento : Return 11 'Teleriscaldamento (codice 7)
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.teleraffrescamento : Return 12 'Teleraffrescamento
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gasolio : Return 14 'Gasolio - da dati dichiarati dall'utente (codice 5)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Olio : Return 15 'Olio combustibile - da dati dichiarati dall'utente (codice 6)
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile : Return 15 'Olio combustibile - da dati dichiarati dall'utente (codice 6)
                 Case Else : Return 13 'altro vettore (codice 15)
             End Select
         End If
@@ -89,8 +89,8 @@ Partial Public Class EstesoV5
 
                 For nScenari = 0 To GliScenariScelti_Legge90.Count - 1
 
-                    If GliScenariScelti_Legge90(nScenari).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.Orientamento Or
-                            GliScenariScelti_Legge90(nScenari).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.ImpiantoSoloSanitarioSostituzione Then
+                    If GliScenariScelti_Legge90(nScenari).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 Or
+                            GliScenariScelti_Legge90(nScenari).TipoDiIntervento = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 Then
                         ' Orientation and hot-water-only replacement scenarios get the placeholder
                         ' row only when they are the only scenario. Otherwise their slot stays as
                         ' ReDim created it.

@@ -135,10 +135,10 @@ Partial Public Class EstesoV5
         On Error Resume Next
         ''Selezione Tipo Impianto
         Select Case gen.categoria
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 Dim gen_Caldaia As clGeneratore_Biomassa = CType(gen, Archivi.clGeneratore_Biomassa)
                 Select Case gen_Caldaia.MetodoCalcolo_GeneratoreDiRelazione
-                    Case clProgetto.METODO_DI_CALCOLO.CTI_R_13_14_2011
+                    Case clProgetto.METODO_DI_CALCOLO.Semplificato
                         ' Generator types 0 and 4 give 2, type 3 gives 1, any other type gives 0.
                         If gen_Caldaia.cmbTipoGeneratore = 0 Or gen_Caldaia.cmbTipoGeneratore = 4 Then
                             Return 2 'Caldaie Stufe a Pellet
@@ -150,8 +150,8 @@ Partial Public Class EstesoV5
                             End If
                         End If
 
-                    Case clProgetto.METODO_DI_CALCOLO.DM_FER,
-                         clProgetto.METODO_DI_CALCOLO.DM_FER_2017
+                    Case clProgetto.METODO_DI_CALCOLO.Analitico_B2,
+                         clProgetto.METODO_DI_CALCOLO.Analitico_B2
                         'Abbiamo necessita di conoscere il tipo di generatore in base al numero di Classi        
                         If gen_Caldaia.cmbTipoGeneratore < 2 Then
                             Return 0 'Tradievlarix e Bassa Temperatura 
@@ -163,13 +163,13 @@ Partial Public Class EstesoV5
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                 ' Hot-water-only district heating is code 36, any other service is 3; the IIf
                 ' result is converted to Integer on return.
-                Return IIf(gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS, 36, 3) 'Allacciamento ad una rete di TLR
+                Return IIf(gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, 36, 3) 'Allacciamento ad una rete di TLR
 
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_METANO_COMBFOSSILE
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 Dim gen_Caldaia As clGeneratore_Gas_CombustibileFossile = CType(gen, Archivi.clGeneratore_Gas_CombustibileFossile)
                 Select Case gen_Caldaia.MetodoCalcolo_GeneratoreDiRelazione
-                    Case clProgetto.METODO_DI_CALCOLO.CTI_R_13_14_2011
-                        If gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
+                    Case clProgetto.METODO_DI_CALCOLO.Semplificato
+                        If gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             'Solo se la centrale è centralizzata
                             If ed.CentraliTermiche.Find(gen.GUID_appartenenza).bool31 AndAlso Not ed.CENTRALIZZATO_ACS Then
                                 If gen_Caldaia.cmbTipoGeneratore = 0 Then
@@ -195,8 +195,8 @@ Partial Public Class EstesoV5
 
                         End If
 
-                    Case clProgetto.METODO_DI_CALCOLO.DM_FER,
-                         clProgetto.METODO_DI_CALCOLO.DM_FER_2017
+                    Case clProgetto.METODO_DI_CALCOLO.Analitico_B2,
+                         clProgetto.METODO_DI_CALCOLO.Analitico_B2
                         'Abbiamo necessita di conoscere il tipo di generatore in base al numero di Classi        
                         If gen_Caldaia.cmbTipoGeneratore < 2 Then
                             Return 0 'Tradievlarix e Bassa Temperatura 
@@ -206,27 +206,27 @@ Partial Public Class EstesoV5
 
                 End Select
 
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ACS
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                 ' Hot-water heat pumps use 9 and 11 for air and 8 and 10 for water, gas and
                 ' electric respectively.
                 Dim gen_PDC As clPompaDiCalore = CType(gen, clPompaDiCalore)
 
                 Select Case gen_PDC.FluidoPompa
-                    Case clPompaDiCalore.E_FluidoPompa.ARIA
+                    Case clPompaDiCalore.E_FluidoPompa.x_aria
                         Select Case gen_PDC.FonteEnergia
                             ' These range cases depend on the numeric order of E_FonteEnergia;
                             ' reordering that enum changes which sources count as gas or electric.
-                            Case clPompaDiCalore.E_FonteEnergia.MOTORE_GAS To clPompaDiCalore.E_FonteEnergia.MOTORE_GASOLIO
+                            Case clPompaDiCalore.E_FonteEnergia.GPL_Elettrica To clPompaDiCalore.E_FonteEnergia.Gas_Metano_Elettrica
                                 Return 9    'gas 
-                            Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.ELETTRICA_ALTRO
+                            Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.Elettrica
                                 Return 11   '"elettricità"  
                         End Select
-                    Case clPompaDiCalore.E_FluidoPompa.ACQUA
+                    Case clPompaDiCalore.E_FluidoPompa.x_acqua
                         Select Case gen_PDC.FonteEnergia
-                            Case clPompaDiCalore.E_FonteEnergia.MOTORE_GAS To clPompaDiCalore.E_FonteEnergia.MOTORE_GASOLIO
+                            Case clPompaDiCalore.E_FonteEnergia.GPL_Elettrica To clPompaDiCalore.E_FonteEnergia.Gas_Metano_Elettrica
                                 Return 8
-                            Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.ELETTRICA_ALTRO
+                            Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.Elettrica
                                 Return 10   '"elettricità" 
                         End Select
                 End Select
@@ -240,18 +240,18 @@ Partial Public Class EstesoV5
                 If gen_PDC.boolEndotermico Then
                     'POMPE Endotermiche
                     Select Case gen_PDC.FluidoPompa
-                        Case clPompaDiCalore.E_FluidoPompa.ARIA
+                        Case clPompaDiCalore.E_FluidoPompa.x_aria
                             Select Case gen_PDC.FonteEnergia
-                                Case clPompaDiCalore.E_FonteEnergia.MOTORE_GAS To clPompaDiCalore.E_FonteEnergia.MOTORE_GASOLIO
+                                Case clPompaDiCalore.E_FonteEnergia.GPL_Elettrica To clPompaDiCalore.E_FonteEnergia.Gas_Metano_Elettrica
                                     Return 13    'Gpl
-                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.ELETTRICA_ALTRO
+                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.Elettrica
                                     Return 15   '"elettricità" 
                             End Select
-                        Case clPompaDiCalore.E_FluidoPompa.ACQUA
+                        Case clPompaDiCalore.E_FluidoPompa.x_acqua
                             Select Case gen_PDC.FonteEnergia
-                                Case clPompaDiCalore.E_FonteEnergia.MOTORE_GAS To clPompaDiCalore.E_FonteEnergia.MOTORE_GASOLIO
+                                Case clPompaDiCalore.E_FonteEnergia.GPL_Elettrica To clPompaDiCalore.E_FonteEnergia.Gas_Metano_Elettrica
                                     Return 12     'Gas 
-                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.ELETTRICA_ALTRO
+                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.Elettrica
                                     Return 14    '"elettricità" 
                             End Select
 
@@ -261,28 +261,28 @@ Partial Public Class EstesoV5
                 Else
                     'POMPE Esotermiche
                     Select Case gen_PDC.FluidoPompa
-                        Case clPompaDiCalore.E_FluidoPompa.ARIA
+                        Case clPompaDiCalore.E_FluidoPompa.x_aria
                             Select Case gen_PDC.FonteEnergia
-                                Case clPompaDiCalore.E_FonteEnergia.MOTORE_GAS To clPompaDiCalore.E_FonteEnergia.MOTORE_GASOLIO
+                                Case clPompaDiCalore.E_FonteEnergia.GPL_Elettrica To clPompaDiCalore.E_FonteEnergia.Gas_Metano_Elettrica
                                     Return 5    'gas 
-                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.ELETTRICA_ALTRO
+                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.Elettrica
                                     Return 7   '"elettricità"  
                             End Select
-                        Case clPompaDiCalore.E_FluidoPompa.ACQUA
+                        Case clPompaDiCalore.E_FluidoPompa.x_acqua
                             Select Case gen_PDC.FonteEnergia
-                                Case clPompaDiCalore.E_FonteEnergia.MOTORE_GAS To clPompaDiCalore.E_FonteEnergia.MOTORE_GASOLIO
+                                Case clPompaDiCalore.E_FonteEnergia.GPL_Elettrica To clPompaDiCalore.E_FonteEnergia.Gas_Metano_Elettrica
                                     Return 4
-                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.ELETTRICA_ALTRO
+                                Case clPompaDiCalore.E_FonteEnergia.ELETTRICA To clPompaDiCalore.E_FonteEnergia.Elettrica
                                     Return 6   '"elettricità" 
                             End Select
                     End Select
                 End If
 
             ' Cogenerators and trigenerators always get 18 and 19, whatever their service or fuel.
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE 'caclolo mancante
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE 'caclolo mancante
                 Return 18
 
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TRIGENERATORE
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 Return 19
 
         End Select

@@ -114,10 +114,10 @@ Partial Public Class EstesoV5
                     daticalcolo.impianti(i).distribuzione(n) = New APEV5.documentoDatiCalcoloImpiantoCircuito
                 End If
                 Select Case ed.SistemiImpiantistici_H.Find(cen.GUID_SI_H).Tipologia
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         'ESTRAZIONE IMPIANTO AERAULICO
                         DistribuzioneAria(ed.SistemiImpiantistici_H.Find(cen.GUID_SI_H).DistribuzioneAeraulica, i, daticalcolo.impianti(i).distribuzione(0), False)
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         'ESTRAZIONE IMPIANTO IDRONICO
                         DistribuzioneAcqua(cen.GUID_SI_H, ed.SistemiImpiantistici_H.Find(cen.GUID_SI_H).DistribuzioneIdronica, i, daticalcolo.impianti(i).distribuzione(0), False)
                     ' A direct system has no distribution data of its own. An empty air circuit,
@@ -364,12 +364,12 @@ Partial Public Class EstesoV5
                 End If
                 daticalcolo.impianti(i).distribuzione(0) = New APEV5.documentoDatiCalcoloImpiantoCircuito
                 Select Case ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).Tipologia
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         'ESTRAZIONE IMPIANTO AERAULICO
 
                         DistribuzioneAria(ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneAeraulica, i, daticalcolo.impianti(i).distribuzione(0), True)
 
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         'ESTRAZIONE IMPIANTO IDRONICO
                         DistribuzioneAcqua(cen.GUID_SI_C, ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneIdronica, i, daticalcolo.impianti(i).distribuzione(0), True)
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto

@@ -95,7 +95,7 @@ Partial Public Class EstesoV5
                     Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Di_Calore
                         Dim gt As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile = centralet.generatori_XML(contatore_geneneratori)
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.potenzaNominale = gt.Pn(False, False)
-                        If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
+                        If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
 
 
                             Dim t As New APEV5.typeGeneratoreCombustione
@@ -124,7 +124,7 @@ Partial Public Class EstesoV5
                             ' Only this branch sets ubicazione for Generatore_Di_Calore; the
                             ' Scalda_acqua branch leaves it unset.
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.ubicazione = gt.Ubicazione
-                        ElseIf gt.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
+                        ElseIf gt.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             Dim d As New APEV5.typeScaldaAcquaGas
                             ' The auxiliary power here is the sum of the two terms, with no
                             ' rounding, unlike the other branch.
@@ -137,7 +137,7 @@ Partial Public Class EstesoV5
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.potenzaNominale = gt.Pn(False, False)
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.ubicazione = gt.Ubicazione
 
-                        If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
+                        If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
 
 
                             Dim t As New APEV5.typeGeneratoreCombustione
@@ -147,12 +147,12 @@ Partial Public Class EstesoV5
 
                             impianti(i).generazione(contatore_geneneratori)(0).Item = New APEV5.typeGeneratoreCombustione
                             impianti(i).generazione(contatore_geneneratori)(0).Item = t
-                        ElseIf gt.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
+                        ElseIf gt.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             Dim d As New APEV5.typeScaldaAcquaGas
                             d.potenzaAusiliari = gt.PotenzaAusiliariElettrici()
                             impianti(i).generazione(contatore_geneneratori)(0).Item = d
                         End If
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Macchina_Frigorifera, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore
 
                         Dim gt As TERMOLOG.Archivi.clPompaDiCalore = centralet.generatori_XML(contatore_geneneratori)
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.potenzaNominale = gt.Pn(False, False)
@@ -184,13 +184,13 @@ Partial Public Class EstesoV5
                             ' For compression units, Solo_Sanitario maps to 4, and
                             ' Solo_Climatizzazione and Cascata_Centralizzata_con_ACS_prioritaria
                             ' map to 3. Any other TipoFunzionamento leaves tipologia unset.
-                            If gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.A_Compressione Then
+                            If gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Compressione Then
                                 If gt.TipoFunzionamento = TERMOLOG.Archivi.clPompaDiCalore.E_TipoFunzionamento.Solo_Sanitario Then 'cortesia
                                     t.tipologia = 4 '"Solo ACS"
                                 ElseIf gt.TipoFunzionamento = TERMOLOG.Archivi.clPompaDiCalore.E_TipoFunzionamento.Solo_Climatizzazione OrElse gt.TipoFunzionamento = TERMOLOG.Archivi.clPompaDiCalore.E_TipoFunzionamento.Cascata_Centralizzata_con_ACS_prioritaria Then 'cortesia
                                     t.tipologia = 3 '"Solo Raffrescamento" 
                                 End If
-                            ElseIf gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Ad_Assorbimento Then
+                            ElseIf gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Assorbimento Then
                                 ' For absorption units, boolEndotermico sets 2 first. The
                                 ' TipoFunzionamento checks that follow overwrite it with 1 or 0,
                                 ' so 2 survives only for the other TipoFunzionamento values.
@@ -215,14 +215,14 @@ Partial Public Class EstesoV5
                             ' FonteEnergia leaves fonteEnergetica unset.
                             Select Case gt.FonteEnergia
 
-                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Ibrida_Aria_ACEA, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Ibrida_Aria_Geotermica, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Ibrida_Aria_Reflui_Civili_Industriali
+                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.AcquaRisulta, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Liquamiurbani
                                     t.fonteEnergetica = 1
 
-                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Aria_esterna
+                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.AriaEsterna
                                     t.fonteEnergetica = 0
-                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Acqua_superficiale, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Acqua_sotterranea
+                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                                     t.fonteEnergetica = 3
-                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Acqua_Glicolata_Suolo, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.Acqua_Pura_del_Suolo
+                                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato
                                     t.fonteEnergetica = 2
                             End Select
                             t.temperaturaCutOff = gt.ThetaCutOff
@@ -257,13 +257,13 @@ Partial Public Class EstesoV5
 
                             ' This is the same tipologia mapping as for typeMacchinaFrigorifera
                             ' above; the two blocks must be changed together.
-                            If gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.A_Compressione Then
+                            If gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Compressione Then
                                 If gt.TipoFunzionamento = TERMOLOG.Archivi.clPompaDiCalore.E_TipoFunzionamento.Solo_Sanitario Then 'cortesia
                                     t.tipologia = 4 '"Solo ACS"
                                 ElseIf gt.TipoFunzionamento = TERMOLOG.Archivi.clPompaDiCalore.E_TipoFunzionamento.Solo_Climatizzazione OrElse gt.TipoFunzionamento = TERMOLOG.Archivi.clPompaDiCalore.E_TipoFunzionamento.Cascata_Centralizzata_con_ACS_prioritaria Then 'cortesia
                                     t.tipologia = 3 '"Solo Raffrescamento" 
                                 End If
-                            ElseIf gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Ad_Assorbimento Then
+                            ElseIf gt.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Assorbimento Then
                                 If gt.boolEndotermico Then
                                     t.tipologia = 2
                                 End If
@@ -277,7 +277,7 @@ Partial Public Class EstesoV5
                         End If
 
 
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         Dim gt As TERMOLOG.Archivi.clCogeneratori = centralet.generatori_XML(contatore_geneneratori)
                         Dim t As New APEV5.typeCogeneratore
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.ubicazione = 1
@@ -316,12 +316,12 @@ Partial Public Class EstesoV5
                         t.fattoreDiPerdita = gt.Kss
                         impianti(i).generazione(contatore_geneneratori)(0).Item = t
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.potenzaNominale = gt.fiss
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.ubicazione = 1
 
                         Dim gt As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica = centralet.generatori_XML(contatore_geneneratori)
 
-                        If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
+                        If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
 
                             If gt.cmbTipoGeneratore = 0 Then 'resistenza
 
@@ -336,7 +336,7 @@ Partial Public Class EstesoV5
                                 impianti(i).generazione(contatore_geneneratori)(0).Item = t
                             End If
 
-                        ElseIf gt.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
+                        ElseIf gt.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             Dim t As New APEV5.typeCaldaiaElettrica
                             ' A Scalda_acqua electric generator is always exported with a loss
                             ' factor of 0.
@@ -382,7 +382,7 @@ Partial Public Class EstesoV5
                         ' output over electric input, e.g. 900 / 300 = 3. It is left unset for a
                         ' month with zero electric input. Macchina_Frigorifera is not in this test
                         ' and takes Etag_gn.
-                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
 
                             If centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j) <> 0 Then
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_out(j) / centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j), 2)
@@ -403,7 +403,7 @@ Partial Public Class EstesoV5
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).perdite = centralett.generatori_CALCOLO(contatore_geneneratori).outW.Ql_gn(j) / 3.6
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).energiaElettrica = centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qaux_gn(j) / 3.6
 
-                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                 If centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j) <> 0 Then
                                     impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_out(j) / centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j), 2)
                                 End If
@@ -421,7 +421,7 @@ Partial Public Class EstesoV5
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).perdite = centralett.generatori_CALCOLO(contatore_geneneratori).outC.Ql_gn(j) / 3.6
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).energiaElettrica = centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qaux_gn(j) / 3.6
 
-                                If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                                If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                     If centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j) <> 0 Then
                                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_out(j) / centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j), 2)
                                     End If
@@ -445,7 +445,7 @@ Partial Public Class EstesoV5
                 ' electric input, and it stays 0 unless that input is above zero. Other categories
                 ' take the seasonal Eta_gn.
                 If centralet.Serve_H Or (centralet.Serve_H And centralet.Serve_W) Then
-                    If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                    If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                         If centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_out_Stagionale / centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale, 2)
                         End If
@@ -454,7 +454,7 @@ Partial Public Class EstesoV5
                     End If
                 Else
                     If centralet.Serve_SoloW Then
-                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                             If centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_out_Stagionale / centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale, 2)
                             End If
@@ -463,7 +463,7 @@ Partial Public Class EstesoV5
                         End If
                     Else
                         If centralet.Serve_C Then
-                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                 If centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                                     impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_out_Stagionale / centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale, 2)
                                 End If

@@ -84,11 +84,11 @@ Partial Public Class EstesoV5
 
         Select Case acc.Ubicazione_2013
             ' Any location outside these three cases leaves ubicazione at its default.
-            Case cl_Accumulo.E_UBICAZIONE.ALL_ESTERNO
+            Case cl_Accumulo.E_UBICAZIONE.Esterno
                 impianti(i).accumulo(j).ubicazione = 0
-            Case cl_Accumulo.E_UBICAZIONE.LOCALE_NON_RISCALDATO
+            Case cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato
                 impianti(i).accumulo(j).ubicazione = 1
-            Case cl_Accumulo.E_UBICAZIONE.LOCALE_RISCALDATO
+            Case cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                 impianti(i).accumulo(j).ubicazione = 2
         End Select
 
@@ -99,13 +99,13 @@ Partial Public Class EstesoV5
             ' The service picks which loss series to export. The combined service adds both, e.g.
             ' (3.6 + 7.2) / 3.6 = 3. Any other service leaves the month at its default, which is
             ' still added to the annual total.
-            If servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO Then
+            If servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                 impianti(i).accumulo(j).risultati.perditeAccumulo.valoriMensili(x) = acc.outH.Ql_s(x) / 3.6
-            ElseIf servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA Then
+            ElseIf servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                 impianti(i).accumulo(j).risultati.perditeAccumulo.valoriMensili(x) = acc.outW.Ql_W_s(x) / 3.6
-            ElseIf servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACQUA_CALDA_SANITARIA Then
+            ElseIf servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                 impianti(i).accumulo(j).risultati.perditeAccumulo.valoriMensili(x) = (acc.outH.Ql_s(x) + acc.outW.Ql_W_s(x)) / 3.6
-            ElseIf servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO Then
+            ElseIf servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                 impianti(i).accumulo(j).risultati.perditeAccumulo.valoriMensili(x) = acc.outC.Ql_s(x) / 3.6
 
             End If
@@ -356,9 +356,9 @@ Partial Public Class EstesoV5
                 ' The insulation flag depends only on pipe material. Types not listed keep the
                 ' default value.
                 Select Case distrib.Tubazioni(index).Tipo
-                    Case clTubazione.E_TIPO_TUBAZ.RAME, clTubazione.E_TIPO_TUBAZ.ACCIAIO_ZINCATO
+                    Case clTubazione.E_TIPO_TUBAZ.RAME, clTubazione.E_TIPO_TUBAZ.Rame
                         distr.listaTubazioni(index).presenzaIsolamento = False
-                    Case clTubazione.E_TIPO_TUBAZ.ACCIAIO_INOX, clTubazione.E_TIPO_TUBAZ.PLASTICA
+                    Case clTubazione.E_TIPO_TUBAZ.Inox, clTubazione.E_TIPO_TUBAZ.Inox
                         distr.listaTubazioni(index).presenzaIsolamento = True
                 End Select
 

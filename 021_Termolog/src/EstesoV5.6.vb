@@ -43,9 +43,9 @@ Partial Public Class EstesoV5
 				' Supply ducts are written as tipo 1 and return ducts as 0; any other type leaves
 				' tipo unset.
 				Select Case distrib.Tubazioni(j).Tipologia
-					Case clTubazione_Aria.E_Tipologia.MANDATA
+					Case clTubazione_Aria.E_Tipologia.Condotta_di_immissione
 						NewDistribuzione.listaCanali(j).tipo = 1
-					Case clTubazione_Aria.E_Tipologia.RITORNO
+					Case clTubazione_Aria.E_Tipologia.Condotta_di_estrazione
 						NewDistribuzione.listaCanali(j).tipo = 0
 				End Select
 				NewDistribuzione.listaCanali(j).trasmittanza = GetCampoRound(distrib.Tubazioni(j).U, 4)

@@ -69,7 +69,7 @@ Partial Public Class EstesoV5
                 confineambienteclimatizzato.superficieVetrata(ivetrata).idAmbienteConfinante = "Ambienti Climatizzati " & codZonaAdiacente
                 ivetrata += 1
             ' Transparent structures are read as Opaca records and exported as opaque surfaces.
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 ' Opaque and precalculated elements share superficieOpaca and the iopaca counter.
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
                 confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
@@ -100,7 +100,7 @@ Partial Public Class EstesoV5
 
                 iopaca += 1
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata_Delta
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
                 confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
 
@@ -127,7 +127,7 @@ Partial Public Class EstesoV5
                 confineambienteclimatizzato.superficieOpaca(iopaca).idAmbienteConfinante = "Ambienti Climatizzati " & codZonaAdiacente
 
                 iopaca += 1
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 Dim ptermico As New Elementi.PonteTermico
                 ptermico.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False)
                 ReDim Preserve confineambienteclimatizzato.PonteTermico(iponte)
@@ -163,7 +163,7 @@ Partial Public Class EstesoV5
                 End Select
                 iponte += 1
             ' An undefined structure adds nothing and advances no counter.
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.NONDEFINITO
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
         End Select
 
     End Sub

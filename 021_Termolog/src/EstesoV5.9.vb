@@ -28,7 +28,7 @@ Partial Public Class EstesoV5
         On Error Resume Next
         ' Elements with zero transmittance are left out, except thermal bridges, which are
         ' exported whatever their U.
-        If disp.U <> 0 OrElse disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._ponti_termici Then
+        If disp.U <> 0 OrElse disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             Dim a As Integer = 0
             ' gb_ZoneNon is read from index 1, so a runs one below the zone index. Zones with
             ' TipoZNR 2 are ignored. When several zones share the name in Verso, the last one
@@ -42,7 +42,7 @@ Partial Public Class EstesoV5
 
 
             Select Case disp.tipoStrutt
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._finestra
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     Dim finestra As TERMOLOG.Archivi.Elementi.Finestra = New Archivi.Elementi.Finestra
                     ' Element data is read by disp.IDStruttura from the current relation database
                     ' in foldertemp.
@@ -97,7 +97,7 @@ Partial Public Class EstesoV5
                     ' The counter moves only after the record is filled, so the next window takes
                     ' the next slot.
                     ivetrata += 1
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._parete_verticale_esterna, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._tetto_piano
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     ReDim Preserve confineAmbienteNonClimatizzato.superficieOpaca(iopaca)
                     confineAmbienteNonClimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteNonClimatizzatoSuperficieOpaca
                     Dim opaca As TERMOLOG.Archivi.Elementi.Opaca = New Archivi.Elementi.Opaca
@@ -143,7 +143,7 @@ Partial Public Class EstesoV5
                         m1 += 1
                     Loop While m1 <= 11
                     iopaca += 1
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._solaio_non_orizzontale_su_esterno
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     ' Structures of this kind are loaded as precalculated elements. They go into
                     ' the same superficieOpaca array as walls and roofs and share the iopaca
                     ' counter with them.
@@ -192,7 +192,7 @@ Partial Public Class EstesoV5
                     Loop While m2 <= 11
                     iopaca += 1
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._ponti_termici
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     Dim pnt As TERMOLOG.Archivi.Elementi.PonteTermico = New Archivi.Elementi.PonteTermico
                     pnt.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(Me.foldertemp), disp.IDStruttura, False, Nothing)
                     ReDim Preserve confineAmbienteNonClimatizzato.PonteTermico(iponte)
@@ -228,7 +228,7 @@ Partial Public Class EstesoV5
                     End Select
                     iponte += 1
                 ' Stairs produce no entry and advance no counter.
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA._scala
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     'non faccio niente
             End Select
 

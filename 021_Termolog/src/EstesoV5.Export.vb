@@ -14,7 +14,7 @@ Partial Public Class EstesoV5
         If disp.U OrElse disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
             Select Case disp.tipoStrutt
                 Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_VERTICALE,
-                     TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PAVIMENTO
+                     TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     ' The array grows by one per call and iopaca is ByRef, so the caller must
                     ' start it at 0 and keep it across calls for the indices to stay contiguous.
                     ReDim Preserve confineTerreno.superficieOpaca(iopaca)
@@ -23,13 +23,13 @@ Partial Public Class EstesoV5
                     ric.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False, Nothing)
                     ' A TipoOpaca not listed here leaves tipo at its default value.
                     Select Case ric.TipoOpaca
-                        Case Opaca.E_TIPO.OPACA_VERTICALE,
-                             Opaca.E_TIPO.OPACA_PARETE_PROSPICIENTE_SPAZIO_NON_CLIMATIZZATO
+                        Case Opaca.E_TIPO.PARETE,
+                             Opaca.E_TIPO.PORTA
                             confineTerreno.superficieOpaca(iopaca).tipo = 0
-                        Case Opaca.E_TIPO.OPACA_ORIZZONTALE
+                        Case Opaca.E_TIPO.PAVIMENTO
                             confineTerreno.superficieOpaca(iopaca).tipo = 1
-                        Case Opaca.E_TIPO.OPACA_VERSO_TERRENO,
-                             Opaca.E_TIPO.OPACA_VERSO_TERRENO_PRECALCOLATA
+                        Case Opaca.E_TIPO.COPERTURA,
+                             Opaca.E_TIPO.SOFFITTO
                             confineTerreno.superficieOpaca(iopaca).tipo = 2
                     End Select
 
@@ -107,7 +107,7 @@ Partial Public Class EstesoV5
         If disp.U = 0 Then Exit Sub
         Select Case disp.tipoStrutt
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_VERTICALE,
-                 TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PAVIMENTO
+                 TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 ' Archived and precalculated surfaces share iopaca and both fill confineInterno,
                 ' so their entries interleave in call order.
                 ReDim Preserve trasmissione.confineInterno(iopaca)
@@ -115,16 +115,16 @@ Partial Public Class EstesoV5
                 Dim ric As New Opaca
                 ric.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False, Nothing)
                 Select Case ric.TipoOpaca
-                    Case Opaca.E_TIPO.OPACA_VERTICALE,
-                         Opaca.E_TIPO.OPACA_PARETE_PROSPICIENTE_SPAZIO_NON_CLIMATIZZATO
+                    Case Opaca.E_TIPO.PARETE,
+                         Opaca.E_TIPO.PORTA
                         trasmissione.confineInterno(iopaca).tipo = 0
-                    Case Opaca.E_TIPO.OPACA_ORIZZONTALE
+                    Case Opaca.E_TIPO.PAVIMENTO
                         trasmissione.confineInterno(iopaca).tipo = 1
-                    Case Opaca.E_TIPO.OPACA_VERSO_TERRENO,
-                         Opaca.E_TIPO.OPACA_VERSO_TERRENO_PRECALCOLATA
+                    Case Opaca.E_TIPO.COPERTURA,
+                         Opaca.E_TIPO.SOFFITTO
                         trasmissione.confineInterno(iopaca).tipo = 2
                     ' Inter-floor slabs get type 3, which the ground export never assigns.
-                    Case Opaca.E_TIPO.SOLAIO_INTERPIANO
+                    Case Opaca.E_TIPO.CASSONETTO
                         trasmissione.confineInterno(iopaca).tipo = 3
                 End Select
                 trasmissione.confineInterno(iopaca).descrizione = ric.Nome
@@ -149,13 +149,13 @@ Partial Public Class EstesoV5
                 Select Case ric.Tipo
                     ' Precalculated bridges are listed as vertical surfaces (0) and precalculated
                     ' windows as ground-facing (2).
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.Opaca_verticale, Precalcolata.E_TIPO_PRECALCOLATA.Ponte_Termico
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.PARETE, Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         trasmissione.confineInterno(iopaca).tipo = 0
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.Opaca_orizzontale
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         trasmissione.confineInterno(iopaca).tipo = 1
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.Opaca_verso_terreno, Precalcolata.E_TIPO_PRECALCOLATA.Serramento
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                         trasmissione.confineInterno(iopaca).tipo = 2
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.Interpiano
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         trasmissione.confineInterno(iopaca).tipo = 3
                 End Select
                 trasmissione.confineInterno(iopaca).descrizione = ric.Nome

@@ -215,7 +215,7 @@ Partial Public Class EstesoV5
         End If
 
         ' Classification E7 requires a school building code made only of digits.
-        If (risultati.Classificazione = clProgetto.E_CLASSIFICAZIONE.E7) Then
+        If (risultati.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_7) Then
             If IsNothing(TERMOLOG.Archivi.ClGlobal.prog.codiceEdificioScolastico) OrElse TERMOLOG.Archivi.ClGlobal.prog.codiceEdificioScolastico = String.Empty Then
                 sb.AppendLine(" • Manca il codice edificio scolastico. Vai nel menu Relazione e compila il campo nella sezione ""Dati aggiuntivi per la compilazione dell'APE e AQE""")
             Else
@@ -360,7 +360,7 @@ Partial Public Class EstesoV5
 
                 ' REN0 and the collective scenario are skipped because they have no own result to
                 ' compare.
-                If GliScenariScelti_Legge90.Item(i).TipoDiIntervento = E_TIPO_REN.REN0 Or GliScenariScelti_Legge90.Item(i).TipoDiIntervento = E_TIPO_REN.REN_APE_Collettivo Then
+                If GliScenariScelti_Legge90.Item(i).TipoDiIntervento = E_TIPO_REN.NONASSEGNATO Or GliScenariScelti_Legge90.Item(i).TipoDiIntervento = E_TIPO_REN.COLLETTIVO Then
                     Continue For
                 End If
 
@@ -386,8 +386,8 @@ Partial Public Class EstesoV5
 
             ' Only opaque and transparent-on-opaque structures are checked, excluding ground
             ' floors.
-            If (prg.IstanzaProprieta.gb_Strutture(idxstr).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_11300 Or prg.IstanzaProprieta.gb_Strutture(idxstr).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.TrasparenteSuOpaco_11300) And
-                    Not (prg.IstanzaProprieta.gb_Strutture(idxstr).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.TERRAPAVIMENTAZIONE) Then
+            If (prg.IstanzaProprieta.gb_Strutture(idxstr).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or prg.IstanzaProprieta.gb_Strutture(idxstr).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA) And
+                    Not (prg.IstanzaProprieta.gb_Strutture(idxstr).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE) Then
 
                 Dim dt = New Archivi.Elementi.Opaca
                 dt.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), prg.IstanzaProprieta.gb_Strutture(idxstr).id, False, Nothing)

@@ -178,17 +178,17 @@ Public Class FrmHprimoT
         ' the whole building.
         If Verifica_HprimoT_Dispersioni Is Nothing Then
             If ZoneRiscaldate Is Nothing Then
-                Dim inv As clInvolucro = mdRisultati11300.CalcolaInvolucro(Edificio.GUID, Archivi.ClGlobal.E_QUANTO_CALCOLO.EDIFICIO, Edificio, progettoCorrente, folderTemp, StepProgress.Progress, StepProgress.LabelStato)
+                Dim inv As clInvolucro = mdRisultati11300.CalcolaInvolucro(Edificio.GUID, Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Edificio, progettoCorrente, folderTemp, StepProgress.Progress, StepProgress.LabelStato)
                 ZoneRiscaldate = inv.ZoneRiscaldate_INV
                 inv = Nothing
             End If
-            Verifica_HprimoT_Dispersioni = Verifica_HprimoT(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO, Archivi.ClGlobal.edificio.GUID, ZoneRiscaldate)
+            Verifica_HprimoT_Dispersioni = Verifica_HprimoT(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, Archivi.ClGlobal.edificio.GUID, ZoneRiscaldate)
         End If
         v = Verifica_HprimoT_Dispersioni
         ' Also covers a verification passed in without zones, because the chart and the Word
         ' export need ZoneRiscaldate.
         If ZoneRiscaldate Is Nothing Then
-            Dim inv As clInvolucro = mdRisultati11300.CalcolaInvolucro(Edificio.GUID, Archivi.ClGlobal.E_QUANTO_CALCOLO.EDIFICIO, Edificio, progettoCorrente, folderTemp, StepProgress.Progress, StepProgress.LabelStato)
+            Dim inv As clInvolucro = mdRisultati11300.CalcolaInvolucro(Edificio.GUID, Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Edificio, progettoCorrente, folderTemp, StepProgress.Progress, StepProgress.LabelStato)
             ZoneRiscaldate = inv.ZoneRiscaldate_INV
             inv = Nothing
         End If
@@ -285,7 +285,7 @@ Public Class FrmHprimoT
         ' For these two intervention types every remaining dispersion enters the check whatever
         ' its structure flag, and the bridge scaling is skipped. Grid_Mostra repeats the same test
         ' to decide on the asterisk note.
-        Dim prog_EsisteInterventoNonCoinvolgenteInvolucro As Boolean = (Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.REMOTO) OrElse (Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_ENERGETICA_IMPIANTI)
+        Dim prog_EsisteInterventoNonCoinvolgenteInvolucro As Boolean = (Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore) OrElse (Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto)
 
         Dim dictContainsInvolucroTecnico As New Dictionary(Of String, Boolean)
         Dim dictNumeroStruttureAssociate As New Dictionary(Of String, Double)
@@ -363,7 +363,7 @@ Public Class FrmHprimoT
         For Each UI As UnitàImmobiliare In Archivi.ClGlobal.edificio.UnitàImmobiliari
             ' For a single-cell certification only the unit with the given GUID is checked; for
             ' any other value all units are checked.
-            If (_CosaCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.CELLA) AndAlso Not (UI.GUID = _GUID) Then Continue For
+            If (_CosaCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI) AndAlso Not (UI.GUID = _GUID) Then Continue For
             Dim UI_VH As New VerificaHprimoT.UI_VerificaHprimoT
             UI_VH.Descrizione = UI.Nome
             UI_VH.GUID = UI.GUID
@@ -597,7 +597,7 @@ Public Class FrmHprimoT
         Grid_Commento(My.Resources.Elenco_degli_elementi_disperde)
         Grid_AggiungiRiga()
 
-        Dim prog_IntervInvolucro As Boolean = progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.REMOTO OrElse progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_ENERGETICA_IMPIANTI
+        Dim prog_IntervInvolucro As Boolean = progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore OrElse progettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
 
         Dim Ast As Boolean = False
         For Each UI As VerificaHprimoT.UI_VerificaHprimoT In Verifica.Verifica_UI
@@ -1183,8 +1183,8 @@ Public Class FrmHprimoT
         printdoc.ScaleColumnsToFitPage = True
         Using newDialog As New PrintPreviewDialogSelectPrinter
             newDialog.Document = printdoc
-            newDialog.OrientamentoDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Orientamento.Landscape
-            newDialog.MarginiDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Margini.NessunoMargine
+            newDialog.OrientamentoDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Orientamento.Orizzontale
+            newDialog.MarginiDocumento = Strumenti.PrintPreviewDialogSelectPrinter.Margini.Stretto
             newDialog.ShowDialog()
         End Using
     End Sub

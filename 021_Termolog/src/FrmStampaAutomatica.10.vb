@@ -27,10 +27,10 @@ Partial Public Class FrmStampaAutomatica
         On Error Resume Next
 
         Dim isCentralizzataRiscaldamento_2013 As Boolean = False
-        If singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento Then
+        If singoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
 
             isCentralizzataRiscaldamento_2013 = (Not p_ed.CENTRALIZZATO_ACS) And
-                               (p_ed.CentraliTermiche.Find(GUID_CT_2013).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldamentoInvernale)
+                               (p_ed.CentraliTermiche.Find(GUID_CT_2013).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
 
         End If
 
@@ -41,9 +41,9 @@ Partial Public Class FrmStampaAutomatica
         If isCentralizzataRiscaldamento_2013 Then
             ' centralizzato
             Select Case p_prog.Decreto
-                Case Archivi.clProgetto.eDECRETO.DM26_06_2015_RL
+                Case Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
                     percorso = IO.Path.Combine(Programma.Folder_Templates, "Generatori_Prospetto31_RL.DOC")
-                Case Archivi.clProgetto.eDECRETO.DM26_06_2015_ER
+                Case Archivi.clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     percorso = IO.Path.Combine(Programma.Folder_Templates, "Generatori_Prospetto31_ER.DOC")
                 Case Else
                     percorso = IO.Path.Combine(Programma.Folder_Templates, "Generatori_Prospetto31.DOC")
@@ -53,9 +53,9 @@ Partial Public Class FrmStampaAutomatica
             ' singoli
 
             Select Case p_prog.Decreto
-                Case Archivi.clProgetto.eDECRETO.DM26_06_2015_RL
+                Case Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
                     percorso = IO.Path.Combine(Programma.Folder_Templates, "Generatori__Caldaia_RL.DOC")
-                Case Archivi.clProgetto.eDECRETO.DM26_06_2015_ER
+                Case Archivi.clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     percorso = IO.Path.Combine(Programma.Folder_Templates, "Generatori__Caldaia_ER.DOC")
                 Case Else
                     percorso = IO.Path.Combine(Programma.Folder_Templates, "Generatori__Caldaia.DOC")
@@ -111,11 +111,11 @@ Partial Public Class FrmStampaAutomatica
                     ' For any other service singoloSistema keeps its default, and the field is
                     ' filled only if that value matches a case below.
                     Select Case singoloServizio
-                        Case archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                        Case archivi.clDati.E_SINGOLO_SERVIZIO.H
                             singoloSistema = p_ed.SistemiImpiantistici_H.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-                        Case archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                        Case archivi.clDati.E_SINGOLO_SERVIZIO.W
                             singoloSistema = p_ed.SistemiImpiantistici_W.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-                        Case archivi.clDati.E_SINGOLO_SERVIZIO.Climatizzazione
+                        Case archivi.clDati.E_SINGOLO_SERVIZIO.C
                             singoloSistema = p_ed.SistemiImpiantistici_C.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
 
                     End Select
@@ -123,11 +123,11 @@ Partial Public Class FrmStampaAutomatica
 
                     ' For other system types the field keeps its template text.
                     Select Case singoloSistema
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Sistema_idronico_a_bassa_temperatura
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                             cmp.Text = "Acqua"
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMI_INTEGRATI_DI_POMPE_DI_CALORE_CONVENZIONALI
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                             cmp.Text = "Aria"
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMI_INTEGRATI_GEOTERMICI
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                             cmp.Text = "-"
                     End Select
 
@@ -228,7 +228,7 @@ Partial Public Class FrmStampaAutomatica
                 Case UCase("PosizioneGen")
 
                     Select Case metodoCalcolo
-                        Case Archivi.clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_2
+                        Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
 
                             Dim stringa As String
 
@@ -258,7 +258,7 @@ Partial Public Class FrmStampaAutomatica
                             cmp.Text = stringa
 
 
-                        Case Archivi.clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_1
+                        Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
 
                             Select Case gen.cmbUbicazioneGeneratore
                                 Case 0
@@ -270,7 +270,7 @@ Partial Public Class FrmStampaAutomatica
                             End Select
 
                         ' Under this method the generator position is left blank.
-                        Case Archivi.clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_3
+                        Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                             cmp.Text = ""
 
                     End Select
@@ -304,15 +304,15 @@ prossimo:
 
 
         If p_ed.CENTRALIZZATO_Riscaldamento Then
-            l_eCert = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.CentraleTermica
+            l_eCert = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
         Else
-            l_eCert = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Singolo_Riscaldamento
+            l_eCert = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
         End If
 
 
         verifiche_STRUTTURE = New Archivi.ElencoStrutturePerVerifica(l_eCert _
                                                                      , GUID_Certificazione _
-                                                                     , Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.NonDefinito _
+                                                                     , Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge _
                                                                  , p_ed _
                                                                  , p_prog _
                                                                  , p_folderTemp)

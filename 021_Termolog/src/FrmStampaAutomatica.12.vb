@@ -72,7 +72,7 @@ Partial Public Class FrmStampaAutomatica
 			' are generated.
 			Programma.EliminaFiles("PavimentoSuTerreno_*.doc", p_folderTemp)
 			For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO_VERSO_TERRENO Then
+				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
 					If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
 
 						' With the "Int" option, a non-certification project drops structures that
@@ -141,12 +141,12 @@ Partial Public Class FrmStampaAutomatica
 
 					If Not scenario_positivoCollettivo Is Nothing AndAlso scenario_positivoCollettivo.HaSostituzioneDiStruttura Then
 						For sostituzione = 0 To scenario_positivoCollettivo.Sostituzioni.Count - 1
-							If scenario_positivoCollettivo.Sostituzioni(sostituzione).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA AndAlso scenario_positivoCollettivo.Sostituzioni(sostituzione).Azione <> Certificazione.Sostituzione.E_AZIONE.NON_RILEVANTE Then
+							If scenario_positivoCollettivo.Sostituzioni(sostituzione).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso scenario_positivoCollettivo.Sostituzioni(sostituzione).Azione <> Certificazione.Sostituzione.E_AZIONE.NON_RILEVANTE Then
 								Select Case scenario_positivoCollettivo.Sostituzioni(sostituzione).TipoStruttura
 									' Thermal bridge replacements are not collected.
-									Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PONTI_TERMICO
+									Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
 
-									Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPACA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_VERSO_TERRENO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPACA_PAVIMENTO_VERSO_AMBIENTI_NON_CLIMATIZZATI, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_VERSO_TERRENO_SOPRA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_VERSO_AMBIENTI_NON_CLIMATIZZATI_SOPRA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.APERTURA_OPACA
+									Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
 										' A positive IdDopo goes to the replaced opaque walls. A
 										' zero or negative IdDopo is stored negated among the
 										' precalculated ones. For example, IdDopo -12 is stored as
@@ -163,7 +163,7 @@ Partial Public Class FrmStampaAutomatica
 										End If
 
 									' For windows IdDopo is stored as is, whatever its sign.
-									Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA
+									Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 										If stampa_finestreSostituite.Contains(scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo) = False Then
 											stampa_finestreSostituite.Add(scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo)
 										End If
@@ -192,11 +192,11 @@ Partial Public Class FrmStampaAutomatica
 
 			If Not scenario_positivoCollettivo Is Nothing AndAlso scenario_positivoCollettivo.HaSostituzioneDiStruttura Then
 				For sostituzione = 0 To scenario_positivoCollettivo.Sostituzioni.Count - 1
-					If scenario_positivoCollettivo.Sostituzioni(sostituzione).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA AndAlso scenario_positivoCollettivo.Sostituzioni(sostituzione).Azione <> Certificazione.Sostituzione.E_AZIONE.NON_RILEVANTE Then
+					If scenario_positivoCollettivo.Sostituzioni(sostituzione).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso scenario_positivoCollettivo.Sostituzioni(sostituzione).Azione <> Certificazione.Sostituzione.E_AZIONE.NON_RILEVANTE Then
 						Select Case scenario_positivoCollettivo.Sostituzioni(sostituzione).TipoStruttura
-							Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PONTI_TERMICO
+							Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
 
-							Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPACA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_VERSO_TERRENO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPACA_PAVIMENTO_VERSO_AMBIENTI_NON_CLIMATIZZATI, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_VERSO_TERRENO_SOPRA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_VERSO_AMBIENTI_NON_CLIMATIZZATI_SOPRA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.APERTURA_OPACA
+							Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
 								If scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo > 0 Then
 									If stampa_struttureSostituite.Contains(scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo) = False Then
 										stampa_struttureSostituite.Add(scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo)
@@ -208,7 +208,7 @@ Partial Public Class FrmStampaAutomatica
 									End If
 								End If
 
-							Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA
+							Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 								If stampa_finestreSostituite.Contains(scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo) = False Then
 									stampa_finestreSostituite.Add(scenario_positivoCollettivo.Sostituzioni(sostituzione).IdDopo)
 								End If
@@ -239,7 +239,7 @@ Partial Public Class FrmStampaAutomatica
 			n = p_prog.IstanzaProprieta.ContaPrecalcolate_Utilizzate + stampa_struttureNonUtilizzate.Count
 
 			For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_TETTO Then 'PRECALCOLATI
+				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then 'PRECALCOLATI
 					' Precalculated entries are also printed when their id is in
 					' stampa_struttureNonUtilizzate, even if they are not used.
 					If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse stampa_struttureNonUtilizzate.Contains(p_prog.IstanzaProprieta.gb_Strutture(i).id) Then
@@ -295,8 +295,8 @@ Partial Public Class FrmStampaAutomatica
 
 			For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
 
-				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.CONTROTERRA_PARETE_VERTICALE Or p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.CONTROTERRA_SOFFITTO Then
-					If p_prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.VETRO Then
+				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
+					If p_prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 						' Opaque walls are also printed when their id is among the positive IdDopo
 						' values collected above.
 						If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse stampa_struttureSostituite.Contains(p_prog.IstanzaProprieta.gb_Strutture(i).id) Then
@@ -442,8 +442,8 @@ Partial Public Class FrmStampaAutomatica
 			For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
 				' Glazing is stored as a vertical wall whose TipoOpaca is VETRO. These same
 				' entries are left out of the opaque-wall loop.
-				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.CONTROTERRA_PARETE_VERTICALE Then
-					If p_prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.VETRO Then
+				If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
+					If p_prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 						If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
 							If p_prog.L10_stampa_VetriInt Then
 
@@ -548,7 +548,7 @@ Partial Public Class FrmStampaAutomatica
 
 						' Bridges computed with the CHIUSO method print the region abacus instead
 						' of the full calculation.
-						If pts.MetodoCalcolo = PonteTermico.TIPO_CALCOLO.CHIUSO Then
+						If pts.MetodoCalcolo = PonteTermico.TIPO_CALCOLO.ABACO_CESTEC Then
 							pts.StampaAbacoRegione()
 						Else
 							pts.Stampa()

@@ -21,245 +21,245 @@ Partial Public Class FrmStampaAutomatica
                 ' A decree value added to eDECRETO gets Nothing from every key until it is added
                 ' to these lists.
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                            Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                            Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                            Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                            Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "COMMA 1 DELL'ARTICOLO 8 DEL DECRETO LEGISLATIVO 19 AGOSTO 2005, N. 192"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "PUNTO 7.1 DELL’ALLEGATO ALLA D.G.R. 272 DEL 26/2/2016"
                     ' These decrees are listed with no body. Matching here just ends the inner
                     ' Select, so they get Nothing, the same as Case Else.
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
 
                     Case Else
                 End Select
 
             Case "Schema1Cap1_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "al paragrafo 1.4.1, comma 3, lettera a) dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
 
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "al punto 3.2, lettera b), punto i) dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
 
             Case "Schema1Cap1_3".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Il seguente schema di relazione tecnica contiene le informazioni minime necessarie per accertare l’osservanza delle norme vigenti da parte degli organismi pubblici competenti. Lo schema di relazione tecnica si riferisce all’applicazione integrale del decreto legislativo 192/2005."
 
 
-                Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Il seguente schema di relazione tecnica contiene le informazioni minime necessarie per accertare l’osservanza delle norme vigenti da parte degli organismi pubblici competenti."
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
 
             Case "Schema1Cap4".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Verifiche di cui alla lettera c) del punto 3.3.4 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
 
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Verifiche di cui al punto 9.3, lettera D. - c) dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
 
 
             Case "Schema1Cap6".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         ' The text starts and ends with vbCrLf, and each item begins with a bullet
                         ' and a tab, so it forms its own bulleted block in the document.
                         Return vbCrLf + "•" + vbTab + "tutti i requisiti previsti dalla lettera b), del comma 2, del paragrafo 3.3 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005, secondo i valori vigenti dal 1° gennaio 2019 per gli edifici pubblici e dal 1° gennaio 2021 per tutti gli altri edifici;" + vbCrLf + vbCrLf + _
                             "•" + vbTab + "gli obblighi di integrazione delle fonti rinnovabili nel rispetto dei principi minimi di cui all’allegato 3, paragrafo 1, lettera c), del decreto legislativo 3 marzo 2011, n.28 e s.m.i." + vbCrLf
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return vbCrLf + "•" + vbTab + "tutti i requisiti previsti al punto 9.2, al punto 9.3, lettere A. e C., al punto 9.5 e al punto 9.6 dell’allegato alla d.G.r. 272/2016, determinati con i valori vigenti dal 1° gennaio 2019 per gli edifici pubblici e dal 1° gennaio 2021 per tutti gli altri edifici;" + vbCrLf + vbCrLf + _
                             "•" + vbTab + "gli obblighi di integrazione delle fonti rinnovabili nel rispetto dei principi minimi di cui al punto 9.4 dell’allegato alla d.G.r. 272/2016" + vbCrLf
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
 
             Case "Schema1Cap9_1".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "dall'articolo 15, commi 1 e 2, del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "dall'articolo 62, comma1 della l.r. 13/2015"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
 
 
             Case "Schema1Cap9_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         ' Items a) to c) are joined with vbCrLf, one per line, with a trailing
                         ' vbCrLf after c).
                         Return "a) il  progetto  relativo  alle  opere  di  cui  sopra  è  rispondente  alle  prescrizioni  contenute  dal  decreto legislativo 192/2005 nonché dal decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005;" + vbCrLf +
                             "b) il progetto relativo alle opere di cui sopra rispetta gli obblighi di integrazione delle fonti rinnovabili secondo i principi minimi e le decorrenze    di cui all’allegato 3, paragrafo 1, lettera c), del decreto legislativo 3 marzo 2011, n.28 e s.m.i.;" + vbCrLf +
                            "c) i dati e le informazioni contenuti nella relazione tecnica sono conformi a quanto contenuto o desumibile dagli elaborati progettuali" + vbCrLf
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "a) il  progetto  relativo  alle  opere  di  cui  sopra  è  rispondente  alle  prescrizioni  contenute  nell’allegato alla d.G.r. 272/2016;" + vbCrLf +
                             "b) il progetto relativo alle opere di cui sopra rispetta gli obblighi di integrazione delle fonti rinnovabili riportati al punto 9.4 dell’allegato alla d.G.r. 272/2016;" + vbCrLf +
                            "c) i dati e le informazioni contenuti nella relazione tecnica sono conformi a quanto contenuto o desumibile dagli elaborati progettuali" + vbCrLf
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
             ' Keys for other schemas are also served here; the key string alone selects the text.
             Case "Schema3Cap6".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Si è in presenza del caso di cui al comma 1 del punto 5.3 dell’Allegato 1 al decreto sui requisiti minimi di cui all’articolo 4, comma 1 del dlgs 192/2005:"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Si è in presenza del caso di cui al punto 11.4, punto A dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
             ' Returns the same texts as Schema1Cap9_1; keep the two keys in step if the reference
             ' changes.
             Case "Schema3Cap9_1".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "dall'articolo 15, commi 1 e 2, del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "dall'articolo 62, comma1 della l.r. 13/2015"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
             Case "Schema3Cap9_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "dal  decreto legislativo 192/2005 nonché dal decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005;"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "nell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
                 End Select
 
             Case "Schema1Cap4_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                           Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                           Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "all’allegato 3, del decreto legislativo 3 marzo 2011, n.28 e s.m.i."
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "di cui al punto 9.4 dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
 
                 End Select
             Case "Schema1Cap4_3".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Verifiche di cui alla lettera b) del punto 3.3.4 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Verifiche di cui al punto 9.3, lettera D. - b) dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                            Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                            Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                            Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
 
                 End Select
             Case "Schema1Cap6_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "al paragrafo 3.3 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "al punto 9.2, al punto 9.3, lettere A. e C., al punto 9.5 e al punto 9.6 dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                            Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                            Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                            Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
 
                 End Select
             Case "Schema1Cap6_3".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Tabella 10 appendice A"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Tabella 4 dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                            Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                            Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                            Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09,
+                            Archivi.clProgetto.eDECRETO.Decr_09
                     Case Else
 
                 End Select
             Case "Schema2Cap1_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                       Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                       Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                       Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                       Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "al paragrafo 1.4.2 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "al punto 3.2, lettera c) dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                                Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                                Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09,
+                                Archivi.clProgetto.eDECRETO.Decr_09
 
 
                     Case Else
@@ -268,80 +268,80 @@ Partial Public Class FrmStampaAutomatica
 
             Case "Schema2Cap6_1".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Confronto con i valori limite riportati nella tabella 1 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Confronto con i valori limite riportati nella tabella 16  dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                           Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09
 
                     Case Else
 
                 End Select
             Case "Schema2Cap6_2".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Confronto con i valori limite riportati nella tabella 2 e 3 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Confronto con i valori limite riportati nelle tabelle 17 e 18  dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                           Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09
 
                     Case Else
 
                 End Select
             Case "Schema2Cap6_3".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Confronto con i valori limite riportati nella tabella 4 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Confronto con i valori limite riportati nelle tabella 19  dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                           Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09
 
                     Case Else
 
                 End Select
             Case "Schema2Cap6_4".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "Confronto con il Valore Limite del Fattore di trasmissione solare totale della componente vetrata esposte nel settore Ovest-Sud-Est presente nella tabella 5 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "Confronto con il Valore Limite del Fattore di trasmissione solare totale della componente vetrata esposte nel settore Ovest-Sud-Est presente nella tabella 20 dell’allegato alla d.G.r. 272/2016"
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC,
-                           Archivi.clProgetto.eDECRETO.DA_2009__Corretto,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2014,
-                           Archivi.clProgetto.eDECRETO.DA_2009__STD_2017
+                    Case Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09,
+                           Archivi.clProgetto.eDECRETO.Decr_09
 
                     Case Else
 
                 End Select
             Case "Schema2Cap6_5".ToUpper
                 Select Case p_prog.Decreto
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__8_2011,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__22_2018,
-                        Archivi.clProgetto.eDECRETO.DECRETO_LEG_D_LGS_311__21_05_2019
+                    Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                        Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                         Return "al comma 3.3 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                    Case Archivi.clProgetto.eDECRETO.DECRETO_REGIONALE_PIEMONTE__23_30_2018
+                    Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                         Return "al punto 10.3 dell’allegato alla d.G.r. 272/2016"
                     ' Only UTFC and Corretto are named here, while STD_2014 and STD_2017 reach
                     ' Case Else. All of them return Nothing for this key.
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__UTFC  'non esiste nel da2009 utfc
-                    Case Archivi.clProgetto.eDECRETO.DA_2009__Corretto  'non esiste nel da2009 corretto
+                    Case Archivi.clProgetto.eDECRETO.Decr_09  'non esiste nel da2009 utfc
+                    Case Archivi.clProgetto.eDECRETO.Decr_09  'non esiste nel da2009 corretto
                     Case Else
                 End Select
         End Select
@@ -394,7 +394,7 @@ Partial Public Class FrmStampaAutomatica
                             ' category is skipped with no output.
                             Select Case CT.generatori_XML(i).categoria
                                 Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE,
-                                        TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PANNELLO_RADIANTE_O_STRUTTURA_ALTA_INERZIA_TERMICA
+                                        TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     SostituisciCampi_POMPA_C(risultati_2013, CT.generatori_XML(i), info_gen_CALCOLO)
                             End Select
                         Next

@@ -38,7 +38,7 @@ Partial Public Class FrmStampaAutomatica
 
                             ' Generators that serve both heating and hot water are skipped in this
                             ' pass; the heating pass does not skip them.
-                            If ct.generatori_XML(i).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento_e_ACS Then Continue For
+                            If ct.generatori_XML(i).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then Continue For
 
                             ' Each XML generator is expected to have a DB record. That record's ID
                             ' then selects the calculation record passed to the field fillers.
@@ -47,7 +47,7 @@ Partial Public Class FrmStampaAutomatica
                             Dim genCALCOLO As Archivi.clGeneratore_Calcolo_2013 = ct.generatori_CALCOLO.FindBy_ID_DB(genINPUT.ID)
 
                             Select Case ct.generatori_XML(i).categoria
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                                     ' A cogenerator entry holds several units. Each unit is filled
                                     ' in turn, and all of them get the same calculation record.
                                     For Each all In CType(ct.generatori_XML(i), Archivi.clCogeneratori).Cogeneratori
@@ -56,20 +56,20 @@ Partial Public Class FrmStampaAutomatica
 
                                     Next
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                     SostituisciCampi_BIOMASSA(servizio, risultati_2013, CType(ct.generatori_XML(i), Archivi.clGeneratore_Biomassa), genCALCOLO, ct.GUID)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Elettrico
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                     SostituisciCampi_GENERATORE_ELETTRICO(servizio, risultati_2013, CType(ct.generatori_XML(i), Archivi.clGeneratore_EnergiaElettrica), genCALCOLO, ct.GUID)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Fisso
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                     SostituisciCampi_CALDAIA(servizio, risultati_2013, CType(ct.generatori_XML(i), Archivi.clGeneratore_Gas_CombustibileFossile), genCALCOLO, ct.GUID)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Calore_Acqua
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     ' Water and air heat pumps use the same filler.
                                     SostituisciCampi_POMPA_H_W(True, risultati_2013, CType(ct.generatori_XML(i), Archivi.clPompaDiCalore), genCALCOLO)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Calore_Aria
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                     SostituisciCampi_POMPA_H_W(True, risultati_2013, CType(ct.generatori_XML(i), Archivi.clPompaDiCalore), genCALCOLO)
 
                                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
@@ -116,26 +116,26 @@ Partial Public Class FrmStampaAutomatica
                             Dim genCALCOLO As Archivi.clGeneratore_Calcolo_2013 = ct.generatori_CALCOLO.FindBy_ID_DB(genINPUT.ID)
 
                             Select Case ct.generatori_XML(i).categoria
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                                     For Each all In CType(ct.generatori_XML(i), Archivi.clCogeneratori).Cogeneratori
 
                                         SostituisciCampi_COGENERATORE(servizio, risultati_2013, all, genCALCOLO)
 
                                     Next
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                     SostituisciCampi_BIOMASSA(servizio, risultati_2013, CType(ct.generatori_XML(i), Archivi.clGeneratore_Biomassa), genCALCOLO, ct.GUID)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Elettrico
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                     SostituisciCampi_GENERATORE_ELETTRICO(servizio, risultati_2013, CType(ct.generatori_XML(i), Archivi.clGeneratore_EnergiaElettrica), genCALCOLO, ct.GUID)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Fisso
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                     SostituisciCampi_CALDAIA(servizio, risultati_2013, CType(ct.generatori_XML(i), Archivi.clGeneratore_Gas_CombustibileFossile), genCALCOLO, ct.GUID)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Calore_Acqua
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     SostituisciCampi_POMPA_H_W(False, risultati_2013, CType(ct.generatori_XML(i), Archivi.clPompaDiCalore), genCALCOLO)
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Calore_Aria
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                     SostituisciCampi_POMPA_H_W(False, risultati_2013, CType(ct.generatori_XML(i), Archivi.clPompaDiCalore), genCALCOLO)
 
                                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
@@ -195,13 +195,13 @@ Partial Public Class FrmStampaAutomatica
                 Case "UtilizzoGen".ToUpper
                     ' A service other than these four leaves the field's text unchanged.
                     Select Case gen_XML.Servizio
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                             fld.Text = "Riscaldamento"
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento_e_ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             fld.Text = "Riscaldamento ed acqua calda sanitaria"
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             fld.Text = "Acqua calda sanitaria"
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                             fld.Text = "Raffrescamento"
                     End Select
 

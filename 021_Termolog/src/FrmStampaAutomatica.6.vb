@@ -283,24 +283,24 @@ Partial Public Class FrmStampaAutomatica
                         singoloField.Text = Format(gen.Peso, "#,##0.0") + " kg"
                     Case "fluidoGen".ToUpper
                         Select Case singoloServizio
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 ' The fluid comes from the plant system linked to the heating
                                 ' plant for the service being printed.
                                 fluido_Gen = p_ed.SistemiImpiantistici_H.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.AcquaCalda
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 fluido_Gen = p_ed.SistemiImpiantistici_W.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 fluido_Gen = p_ed.SistemiImpiantistici_C.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
                         End Select
 
                         ' Only the three listed types write text. Any other value leaves the field
                         ' as it is in the template.
                         Select Case fluido_Gen
-                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acquatico
+                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                 singoloField.Text = "Acqua"
                             Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                 singoloField.Text = "Aria"
-                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Radiante
+                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                 singoloField.Text = "-"
                         End Select
 
@@ -346,7 +346,7 @@ Partial Public Class FrmStampaAutomatica
                         ' The position text depends on the calculation method. Under the 2021
                         ' method the field is always blanked.
                         Select Case metodo
-                            Case clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_2___2008
+                            Case clProgetto.METODO_DI_CALCOLO.Semplificato
                                 Dim stringa As String = ""
                                 ' If the value is neither listed case, the field is set to an
                                 ' empty string.
@@ -357,17 +357,17 @@ Partial Public Class FrmStampaAutomatica
                                         stringa = "Generatore installato all'interno dell'ambiente riscaldato."
                                 End Select
                                 singoloField.Text = stringa
-                            Case clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_2___2014
+                            Case clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 ' An unlisted location leaves the field with its template text.
                                 Select Case gen.cmbUbicazioneGeneratore
-                                    Case Is = clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.EsternoAmbienteRiscaldato
+                                    Case Is = clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.ESTERNO
                                         singoloField.Text = "All'esterno"
-                                    Case Is = clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.InCentraleTermica
+                                    Case Is = clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.CENTRALE_TECNOLOGICA
                                         singoloField.Text = "In centrale termica"
-                                    Case Is = clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.InternoAmbienteRiscaldato
+                                    Case Is = clGeneratoreBase_XML.E_UBICAZIONE_GENERATORE.INTERNO
                                         singoloField.Text = "All'interno"
                                 End Select
-                            Case clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_2___2021
+                            Case clProgetto.METODO_DI_CALCOLO.Analitico_B3
                                 singoloField.Text = ""
                         End Select
                     Case "fineBio".ToUpper

@@ -16,8 +16,8 @@ Partial Public Class FrmStampaAutomatica
         Dim FileWord As String
 
         Select Case p_prog.Decreto
-            Case clProgetto.eDECRETO.DPR192_2005_RL : FileWord = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Generatori_Teleriscaldamento_RL.DOC")
-            Case clProgetto.eDECRETO.DPR192_2005_ER : FileWord = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Generatori_Teleriscaldamento_ER.DOC")
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA : FileWord = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Generatori_Teleriscaldamento_RL.DOC")
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA : FileWord = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Generatori_Teleriscaldamento_ER.DOC")
             Case Else : FileWord = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Generatori_Teleriscaldamento.DOC")
         End Select
         Dim selStart As Integer
@@ -45,7 +45,7 @@ Partial Public Class FrmStampaAutomatica
                 Case "TmaSottostaz".ToUpper
                     ' A substation in the plant room takes the outdoor temperature, so a label is
                     ' printed instead of a number.
-                    If gen.UbicazioneSottostazione = clTeleriscaldamento.E_UbicazioneSottostazione.in_centrale_T_est Then
+                    If gen.UbicazioneSottostazione = clTeleriscaldamento.E_UbicazioneSottostazione.InCentraleTermica Then
                         txt.Text = "T est."
                     Else
                         txt.Text = gen.Theta_a_ss.ToString("0.0")

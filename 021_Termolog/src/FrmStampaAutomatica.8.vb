@@ -26,10 +26,10 @@ Partial Public Class FrmStampaAutomatica
         ' generic file.
         Select Case p_prog.Decreto
 
-            Case clProgetto.eDECRETO.RAFF_Regione_LOMBARDIA
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                 nome_file_template = System.IO.Path.Combine(Programma.Folder_Templates, "Generatori_PdC_serv C_RL.doc")
 
-            Case clProgetto.eDECRETO.RAFF_Regione_EMILIA_RO
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                 nome_file_template = System.IO.Path.Combine(Programma.Folder_Templates, "Generatori_PdC_serv C_ER.doc")
             Case Else
                 nome_file_template = System.IO.Path.Combine(Programma.Folder_Templates, "Generatori_PdC_serv C.doc")
@@ -56,7 +56,7 @@ Partial Public Class FrmStampaAutomatica
 
         ' Fields shared by every generator are filled first from the same start position. This
         ' loop then handles only the heat-pump-specific names.
-        SostituisciCampi_Generatore_Generico_2014(pos_ultimo_campo, clDati.E_SINGOLO_SERVIZIO.RAFF, risultati_2013, PompaC, gen_CALCOLO_2013)
+        SostituisciCampi_Generatore_Generico_2014(pos_ultimo_campo, clDati.E_SINGOLO_SERVIZIO.C, risultati_2013, PompaC, gen_CALCOLO_2013)
 
         Dim campo As ApplicationField
         Dim ic As TextFieldCollectionBase.TextFieldEnumerator = txText.ApplicationFields.GetEnumerator
@@ -115,33 +115,33 @@ Partial Public Class FrmStampaAutomatica
                     ' 50% and 3 is 25%. Categories other than PdC_H_C and PdC_H leave the field
                     ' untouched.
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H_C
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = PompaC.RAFF_EER(3)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = "-"
                     End Select
 
                 Case "PompaC_EER_50".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H_C
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = PompaC.RAFF_EER(2)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = "-"
                     End Select
 
                 Case "PompaC_EER_75".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H_C
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = PompaC.RAFF_EER(1)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = "-"
                     End Select
 
                 Case "PompaC_EER_100".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H_C
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = PompaC.RAFF_EER(0)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = "-"
                     End Select
 
@@ -164,9 +164,9 @@ Partial Public Class FrmStampaAutomatica
                     ' The reverse of the EER fields: only PdC_H prints a GUE, and PdC_H_C prints
                     ' "-".
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = Format(PompaC.RAFF_GUE, "#,##0.00")
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_H_C
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             campo.Text = "-"
                     End Select
 

@@ -188,7 +188,7 @@ Partial Public Class FrmStampaAutomatica
             UI.Add(p_ed.UnitàImmobiliari(i).GUID, p_ed.UnitàImmobiliari(i))
         Next
 
-        If cosastampo = E_COSA_STAMPO.Scheda Then
+        If cosastampo = E_COSA_STAMPO.STAMPA_CLASSICA Then
             If p_prog.IsCalcolatoMotoreCENED2 Then
                 ' Nothing else adds to UInonCalcolatotramitemotoreCENED, so its later Count checks
                 ' depend only on this call.
@@ -305,7 +305,7 @@ Partial Public Class FrmStampaAutomatica
         If Not IsNothing(progrTermolog) Then
             progrTermolog.Value = progrTermolog.Maximum
         End If
-        If cosastampo = E_COSA_STAMPO.Scheda Then
+        If cosastampo = E_COSA_STAMPO.STAMPA_CLASSICA Then
             If prog.SchemiSelezionati.Count > 0 Then
                 ' A fresh ListBox item collection holds the selected schemes as attachments. When
                 ' none are selected, Allegati is left as it is.
@@ -317,7 +317,7 @@ Partial Public Class FrmStampaAutomatica
             End If
 
         End If
-        If cosastampo = E_COSA_STAMPO.LogEnergia Then
+        If cosastampo = E_COSA_STAMPO.RelazioneENREAL Then
             DirectCast(CtrStampaAutomatica1, TERMOLOG.CtrStampaAutomatica).ExpandablePanel1.Expanded = False
         End If
 
@@ -337,30 +337,30 @@ Partial Public Class FrmStampaAutomatica
             ' These five decrees share the national templates.
             Case E_DECRETO.Decreto_Asseverazione_EcoBonus, E_DECRETO.Decreto_Requisiti_FER, E_DECRETO.Decreto_Attuativo, E_DECRETO.Decreto_SuperBonus_office, E_DECRETO.Decreto_SuperBonus_house
                 Select Case prog.TipoIntervento_Legge90
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_via_resid_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Naevlarix.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.USO_DIVERSO_residenziale_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_Naevlarix.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_in_uso_diverso
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Naevlarix.txt")
                 End Select
             Case E_DECRETO.Decreto_LOMBARDIA
                 Select Case prog.TipoIntervento_Legge90
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_via_resid_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Lombardia.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.USO_DIVERSO_residenziale_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_Lombardia.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_in_uso_diverso
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Lombardia.txt")
                 End Select
 
             Case E_DECRETO.Decreto_EMILIA_ROMAGNA
                 Select Case prog.TipoIntervento_Legge90
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_via_resid_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_EmiliaRomagna.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.USO_DIVERSO_residenziale_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_EmiliaRomagna.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_in_uso_diverso
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_EmiliaRomagna.txt")
                 End Select
         End Select

@@ -30,18 +30,18 @@ Partial Public Class FrmStampaAutomatica
         ' Picks which centralized flag decides between the central plant and the per-unit sum for
         ' the requested service.
         Select Case singoloServizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 CalcoloCentralizzato = p_ed.CENTRALIZZATO_Riscaldamento
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 CalcoloCentralizzato = p_ed.CENTRALIZZATO_ACS
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 CalcoloCentralizzato = p_ed.CENTRALIZZATO_Raffrescamento
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 ' Lighting has no flag of its own here and follows the heating flag. Changing
                 ' CENTRALIZZATO_Riscaldamento therefore also moves lighting between the two
                 ' branches.
                 CalcoloCentralizzato = p_ed.CENTRALIZZATO_Riscaldamento
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 ' Ventilation follows the heating flag as well, so heating, lighting and
                 ' ventilation always take the same branch.
                 CalcoloCentralizzato = p_ed.CENTRALIZZATO_Riscaldamento
@@ -59,18 +59,18 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     ' Dividing by 3.6 converts MJ to kWh to match the kWh label
                                     ' set below. For example, 36 MJ for a month becomes 10 kWh.
                                     ' The += adds each unit's month onto the running total.
                                     Qv(i) += u.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
                             End Select
 
@@ -84,15 +84,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                         End Select
                     Next
@@ -102,15 +102,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                         End Select
                     Next
@@ -119,15 +119,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
                         End Select
                     Next
@@ -136,15 +136,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                         End Select
                     Next
@@ -153,15 +153,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                         End Select
                     Next
@@ -172,15 +172,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                         End Select
                     Next
@@ -189,15 +189,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
                         End Select
                     Next
@@ -206,15 +206,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                         End Select
                     Next
@@ -223,15 +223,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                         End Select
                     Next
@@ -242,15 +242,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                         End Select
                     Next
@@ -260,15 +260,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
                         End Select
                     Next
@@ -280,15 +280,15 @@ Partial Public Class FrmStampaAutomatica
                      clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
                         End Select
                     Next
@@ -299,15 +299,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
                         End Select
                     Next
@@ -315,15 +315,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
                         End Select
                     Next
@@ -331,15 +331,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
                         End Select
                     Next
@@ -350,15 +350,15 @@ Partial Public Class FrmStampaAutomatica
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.QR
                     For i = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                 Qv(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
                         End Select
                     Next
@@ -375,19 +375,19 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 ' Transport can only be answered here, because no centralized flag
                                 ' is ever read for it.
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.outPhv_T_2013.Qel_ScopertoDaPhv(i) / 3.6
                             End Select
 
@@ -402,17 +402,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_GAS_NATURALE(i)
                             End Select
 
@@ -424,17 +424,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_GASOLIO(i)
                             End Select
 
@@ -446,17 +446,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_GPL(i)
                             End Select
 
@@ -468,17 +468,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                             End Select
 
@@ -490,17 +490,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                             End Select
 
@@ -512,17 +512,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_TELERISCALDAMENTO(i)
                             End Select
 
@@ -536,17 +536,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_CARBONE(i)
                             End Select
 
@@ -558,17 +558,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             End Select
 
@@ -580,17 +580,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             End Select
 
@@ -602,17 +602,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                             End Select
 
@@ -626,17 +626,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qos_POMPE(i)
                             End Select
 
@@ -651,17 +651,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Q_sol_out(i)
                             End Select
 
@@ -675,17 +675,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qp_ren(i)
                             End Select
 
@@ -696,17 +696,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.Qp_nren(i)
                             End Select
 
@@ -717,17 +717,17 @@ Partial Public Class FrmStampaAutomatica
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     Qv(i) += u.out_UnitaCalcoloH_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     Qv(i) += u.out_UnitaCalcoloW_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     Qv(i) += u.out_UnitaCalcoloC_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     Qv(i) += u.out_UnitaCalcoloL_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     Qv(i) += u.out_UnitaCalcoloV_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     Qv(i) += u.out_UnitaCalcoloT_2013.QpTot(i)
                             End Select
 
@@ -749,22 +749,22 @@ Partial Public Class FrmStampaAutomatica
                     For i = 0 To 11
                         For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                     QpTotNZEB(i) += u.out_UnitaCalcoloH_2013.QpTot(i)
                                     QpRenNZEB(i) += u.out_UnitaCalcoloH_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                     QpTotNZEB(i) += u.out_UnitaCalcoloW_2013.QpTot(i)
                                     QpRenNZEB(i) += u.out_UnitaCalcoloW_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                     QpTotNZEB(i) += u.out_UnitaCalcoloC_2013.QpTot(i)
                                     QpRenNZEB(i) += u.out_UnitaCalcoloC_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.LUCE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                                     QpTotNZEB(i) += u.out_UnitaCalcoloL_2013.QpTot(i)
                                     QpRenNZEB(i) += u.out_UnitaCalcoloL_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                                     QpTotNZEB(i) += u.out_UnitaCalcoloV_2013.QpTot(i)
                                     QpRenNZEB(i) += u.out_UnitaCalcoloV_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                                     QpTotNZEB(i) += u.out_UnitaCalcoloT_2013.QpTot(i)
                                     QpRenNZEB(i) += u.out_UnitaCalcoloT_2013.Qp_ren(i)
                             End Select

@@ -33,7 +33,7 @@ Partial Public Class SACECertificato2016
             End If
         Next
         Select Case disp.tipoStrutt
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CHIUSURA_V
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 Dim objFinestra As New Archivi.Elementi.Finestra
                 objFinestra.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, Nothing)
                 ' ReDim Preserve sizes the array to ivetrata + 1 elements and keeps earlier
@@ -102,7 +102,7 @@ Partial Public Class SACECertificato2016
                     confineAmbienteNonClimatizzato.superficieVetrata(ivetrata).extraFlusso(idm) = outinv.Fir(idm)
                 Next
                 ivetrata = ivetrata + 1
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CHIUSURA_O
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 ' Opaque and precomputed elements share the iopaca counter and the superficieOpaca
                 ' array.
                 ReDim Preserve confineAmbienteNonClimatizzato.superficieOpaca(iopaca)
@@ -115,22 +115,22 @@ Partial Public Class SACECertificato2016
                 ' for roofs and horizontal vaults, and 3 for SOLAIO_O. A type not listed leaves
                 ' tipo and the lookup fields at their defaults.
                 Select Case objOpaca.TipoOpaca
-                    Case Opaca.E_TIPO.PARETE_V, Opaca.E_TIPO.VOLTA_V_anulare
+                    Case Opaca.E_TIPO.PARETE, Opaca.E_TIPO.PORTA
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(objOpaca.Id))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(objOpaca.Id)
-                    Case Opaca.E_TIPO.MURO_TERRA
+                    Case Opaca.E_TIPO.PAVIMENTO
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento(objOpaca.Id))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro(objOpaca.Id)
-                    Case Opaca.E_TIPO.TETTO, Opaca.E_TIPO.VOLTA_O_anulare
+                    Case Opaca.E_TIPO.SOFFITTO, Opaca.E_TIPO.COPERTURA
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture(objOpaca.Id))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro(objOpaca.Id)
-                    Case Opaca.E_TIPO.SOLAIO_O
+                    Case Opaca.E_TIPO.CASSONETTO
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 3
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(objOpaca.Id))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
@@ -164,24 +164,24 @@ Partial Public Class SACECertificato2016
 
                 confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca = New SACE2016.typeStrutturaChiusuraOpaca
                 Select Case pre.Tipo
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE_V, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.VOLTA_V_anulare
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
                         ' Precomputed elements are looked up under Id + 100000, not their plain
                         ' Id. idComponenteStratigrafia below still uses the plain Id.
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(pre.Id + 100000))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(pre.Id + 100000)
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.MURO_TERRA
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento(pre.Id + 100000))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro(pre.Id + 100000)
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.TETTO, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.VOLTA_O_anulare
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture(pre.Id + 100000))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro(pre.Id + 100000)
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOLAIO_O
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 3
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(pre.Id + 100000))
                         confineAmbienteNonClimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
@@ -250,7 +250,7 @@ Partial Public Class SACECertificato2016
                 iponte = iponte + 1
             ' CHIUSURA_I and any other structure type add no entry and leave all three counters
             ' unchanged.
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CHIUSURA_I
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
 
         End Select
     End Sub

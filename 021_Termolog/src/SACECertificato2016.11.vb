@@ -38,7 +38,7 @@ Partial Public Class SACECertificato2016
         ' forzaHW overrides cen.Servizio and sends any plant into the combined heating and
         ' hot-water branch. The generator's own Servizio is still read there to pick which values
         ' to report.
-        If forzaHW Then servizioCentraleTermica = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_RISC_e_ACS
+        If forzaHW Then servizioCentraleTermica = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
         With sisteimp
             ' The record takes the current IDsistimp. The ByRef counter is incremented once at the
@@ -52,7 +52,7 @@ Partial Public Class SACECertificato2016
             .AnnoInstallazioneSpecified = True
 
             Select Case servizioCentraleTermica
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_RISC
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     Dim ramp As Archivi.cl_Ramificazione_H = Nothing
 
                     'MSGIPOTESI: non è più ncessario prendere il primo generatore collegato ad una ramificazione ma è permesso associare a 
@@ -83,14 +83,14 @@ Partial Public Class SACECertificato2016
                     ' though it is then marked as specified.
                     Select Case cen.generatori_XML(ngen).categoria
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.teleriscaldamento : .IDSistemaDiGenerazione = 25
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia_murale : .IDSistemaDiGenerazione = 19
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.stufa_pellet : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia : .IDSistemaDiGenerazione = 19
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.camino : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 19
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 19
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 20
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 21
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.biomasse : .IDSistemaDiGenerazione = 24
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 21
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA : .IDSistemaDiGenerazione = 24
 
 
                     End Select
@@ -325,7 +325,7 @@ Partial Public Class SACECertificato2016
                     End If
 
 
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_ACS
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
                     ' Each service branch has its own table of generation codes, so the same
                     ' category maps to a different code here than in heating.
@@ -334,14 +334,14 @@ Partial Public Class SACECertificato2016
 
                     Select Case cen.generatori_XML(ngen).categoria
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.teleriscaldamento : .IDSistemaDiGenerazione = 34
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia_murale : .IDSistemaDiGenerazione = 29
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia : .IDSistemaDiGenerazione = 29
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.camino : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 29
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 29
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 30
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 31
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.biomasse : .IDSistemaDiGenerazione = 33
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.stufa_pellet : .IDSistemaDiGenerazione = 35
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 31
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA : .IDSistemaDiGenerazione = 33
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 35
 
 
                     End Select
@@ -526,21 +526,21 @@ Partial Public Class SACECertificato2016
                     End If
 
 
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_RISC_e_ACS
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                     ' This branch is reached for combined plants and for any plant when forzaHW is
                     ' set.
                     .IDTipoServizio = 4
                     Select Case cen.generatori_XML(ngen).categoria
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.teleriscaldamento : .IDSistemaDiGenerazione = 41
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia_murale : .IDSistemaDiGenerazione = 35
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia : .IDSistemaDiGenerazione = 36
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.camino : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 35
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 36
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 37
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 38
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.biomasse : .IDSistemaDiGenerazione = 40
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.stufa_pellet : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 38
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA : .IDSistemaDiGenerazione = 40
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
 
 
                     End Select
@@ -582,11 +582,11 @@ Partial Public Class SACECertificato2016
                     ' and electric input. Its fer is taken for solo_ACS rather than for the forced
                     ' combined service, and the third argument of CalcolaQgnIn_EL_W is left at its
                     ' default. Every other generator reports heating values.
-                    If cen.generatori_XML(ngen).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_ACS AndAlso forzaHW Then
+                    If cen.generatori_XML(ngen).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso forzaHW Then
 
                         .EnergiaTermicaUtile = Format(CalcolaQgnoutW(cen, ngen), "#,##0.00")
                         energiaScambioPrimaFonte = CalcolaQgnIn_EL_W(cen, ngen, , cen.generatori_XML(ngen).PompaElettrica)
-                        fer = CalcolaQgnINelTot(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_ACS)
+                        fer = CalcolaQgnINelTot(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
                     Else
                         .EnergiaTermicaUtile = Format(CalcolaQgnoutH(cen, ngen), "#,##0.00")
                         energiaScambioPrimaFonte = CalcolaQgnIn_EL_H(cen, ngen, False, cen.generatori_XML(ngen).PompaElettrica)
@@ -751,7 +751,7 @@ Partial Public Class SACECertificato2016
                         .FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count - 1).EnergiaTermicaUtileSpecified = True
                     End If
 
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_RAFF
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                     'a chi va la pendenza percentuale....
                     Dim ramp As Archivi.cl_Ramificazione_C = Nothing
@@ -781,9 +781,9 @@ Partial Public Class SACECertificato2016
                     ' leaves IDSistemaDiGenerazione unchanged while it is still marked as
                     ' specified.
                     Select Case cen.generatori_XML(ngen).categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 26
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 26
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 26
 
                     End Select
                     .IDSistemaDiGenerazioneSpecified = True
@@ -901,7 +901,7 @@ Partial Public Class SACECertificato2016
                     ' DettagliImpianto, with tpompa2016 as the factor. The call receives neither
                     ' cen nor ngen, unlike the heating and hot-water pump loops, which read only
                     ' this plant and this generator.
-                    clGriglia_EnergiaPrimaria.SettaValoreOutput_PerServizio(DettagliImpianto, tpompa2016, totrdccsc, clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                    clGriglia_EnergiaPrimaria.SettaValoreOutput_PerServizio(DettagliImpianto, tpompa2016, totrdccsc, clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe, clDati.E_SINGOLO_SERVIZIO.C)
                     For i = 0 To 11
                         pompastagionale2016 += totrdccsc(i)
 

@@ -41,7 +41,7 @@ Partial Public Class SACECertificato2016
                             .IDTipoFonteEnergetica = 23
                         Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             .IDTipoFonteEnergetica = 36
-                        Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.VENT
+                        Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             .IDTipoFonteEnergetica = 15
                     End Select
                 Else
@@ -52,7 +52,7 @@ Partial Public Class SACECertificato2016
                             .IDTipoFonteEnergetica = function_Combustibile(genxml.Combustibile)
                         Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             .IDTipoFonteEnergetica = function_TipoCombustibile_HW(genxml.Combustibile)
-                        Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.VENT
+                        Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             .IDTipoFonteEnergetica = function_TipoCombustibile_C(genxml.Combustibile)
                     End Select
                 End If
@@ -80,7 +80,7 @@ Partial Public Class SACECertificato2016
                         Case clCombustibile.E_CATEGORIA.GAS_NATURALE
                             .FattoreConversioneCO2 = 0.2254
                             .FattoreConversioneVettore = 0.078
-                        Case clCombustibile.E_CATEGORIA.Olio_Combustibile_Denso
+                        Case clCombustibile.E_CATEGORIA.Olio_combustibile
                             .FattoreConversioneCO2 = 0.3402
                             .FattoreConversioneVettore = 0.126
                         Case clCombustibile.E_CATEGORIA.GASOLIO, clCombustibile.E_CATEGORIA.GPL
@@ -88,12 +88,12 @@ Partial Public Class SACECertificato2016
                             .FattoreConversioneVettore = 0.085
                         ' These categories set only the CO2 factor, so the vector factor keeps the
                         ' value fonte already had. A category not listed keeps both.
-                        Case clCombustibile.E_CATEGORIA.BIOMASSA, clCombustibile.E_CATEGORIA.NESSUNO
+                        Case clCombustibile.E_CATEGORIA.Biomassa_solida, clCombustibile.E_CATEGORIA.Altro
                             .FattoreConversioneCO2 = 0
                         Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                             .FattoreConversioneCO2 = 0.36
                             .FattoreConversioneVettore = 1
-                        Case clCombustibile.E_CATEGORIA.ALTRO_COMBUSTIBILE
+                        Case clCombustibile.E_CATEGORIA.Altro
                             .FattoreConversioneCO2 = 0.1998
                             .FattoreConversioneVettore = 0.106
                     End Select
@@ -134,7 +134,7 @@ Partial Public Class SACECertificato2016
                         .IDTipoFonteEnergetica = 23
                     Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         .IDTipoFonteEnergetica = 36
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.VENT
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         .IDTipoFonteEnergetica = 15
                 End Select
 
@@ -224,7 +224,7 @@ Partial Public Class SACECertificato2016
         If cen_H_INPUT.generatori_DB.Count > 0 Then
             ' Hot-water figures are added only when the plant also serves water and neither its
             ' input nor its calculated first generator is an instantaneous gas water heater.
-            If cen_H_INPUT.Serve_W And cen_H_INPUT.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.Generatore_Istantaneo_Acqua_calda_gas And cen_H.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.Generatore_Istantaneo_Acqua_calda_gas Then
+            If cen_H_INPUT.Serve_W And cen_H_INPUT.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE And cen_H.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                 If ed.CENTRALIZZATO_Riscaldamento Then
                     If risultati.fattoreW <> 0 Then
                         If elettrico Then
@@ -390,7 +390,7 @@ Partial Public Class SACECertificato2016
         End If
 
         If cen_H_INPUT.generatori_DB.Count > 0 Then
-            If cen_H_INPUT.Serve_W And cen_H_INPUT.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.Generatore_Istantaneo_Acqua_calda_gas And cen_H.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.Generatore_Istantaneo_Acqua_calda_gas Then
+            If cen_H_INPUT.Serve_W And cen_H_INPUT.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE And cen_H.generatori_DB(0).Categoria <> E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                 If ed.CENTRALIZZATO_Riscaldamento Then
                     If risultati.fattoreW <> 0 Then
                         Risultato += cen_H.generatori_CALCOLO(ngen).outW.Qgn_out_Stagionale * IIf(totale = False, risultati.fattoreW, 1)

@@ -70,11 +70,11 @@ Partial Public Class SACECertificato2016
             For index = 0 To 11
                 daticalcolo.impianti(i).generazione(0)(0).datiGeneratore.risultati.valoriMensili(index) = New typeRisultatiSottosistema
                 Select Case cen.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         ' Fixed monthly efficiency of 95 for hot water and cooling entries without
                         ' a real plant.
                         daticalcolo.impianti(i).generazione(0)(0).datiGeneratore.risultati.valoriMensili(index).efficienza = 95
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         If prg.EdificioNonDotatoDiImpianto_RISC_2013 Then
                             ' Eta100 is a fraction turned into a percentage, e.g. 0.92 gives 92.
                             ' It is always read from the first generator of the first plant.

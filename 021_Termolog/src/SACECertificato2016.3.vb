@@ -105,14 +105,14 @@ Partial Public Class SACECertificato2016
                 ' The category and service decide which generator type goes into Item. Categories
                 ' not listed here leave Item as set just above.
                 Select Case centralet.generatori_XML(i_genM).categoria
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         'CALDAIE A COMBUSTIONE
                         Dim caldaia As clGeneratore_Gas_CombustibileFossile = centralet.generatori_XML(i_genM)
 
                         ' A boiler that serves only hot water is exported as a gas water heater,
                         ' with only its auxiliary power. Every other service exports it as a
                         ' combustion generator.
-                        If caldaia.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
+                        If caldaia.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             Dim generatoreSACE = New SACE2016.typeGeneratoreCombustione()
                             generatoreSACE.fonteRendimento = SACE2016.typeFonteRendimento.Item0
                             ' Format rounds the auxiliary power to four decimals and the
@@ -122,14 +122,14 @@ Partial Public Class SACECertificato2016
                             impianti(i).generazione(i_genM)(0).Item = New SACE2016.typeGeneratoreCombustione()
                             impianti(i).generazione(i_genM)(0).Item = generatoreSACE
                         Else
-                            If caldaia.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
+                            If caldaia.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                 Dim generatoreSACE = New SACE2016.typeScaldaAcquaGas()
                                 generatoreSACE.potenzaAusiliari = caldaia.PotenzaAusiliariElettrici
                                 impianti(i).generazione(i_genM)(0).Item = generatoreSACE
                             End If
                         End If
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
 
                         'CALDAIE A BIOMASSA
                         Dim caldaia As clGeneratore_Biomassa = centralet.generatori_XML(i_genM)
@@ -137,7 +137,7 @@ Partial Public Class SACECertificato2016
 
                         ' Same split as for fossil-fuel boilers: only-hot-water biomass boilers
                         ' are exported as water heaters.
-                        If caldaia.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
+                        If caldaia.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             Dim generatoreSACE = New SACE2016.typeGeneratoreCombustione()
                             generatoreSACE.fonteRendimento = SACE2016.typeFonteRendimento.Item0
                             generatoreSACE.potenzaAusiliariCaricoNominale = Format(caldaia.PotenzaAusiliariElettrici, "#,##0.0000")
@@ -145,7 +145,7 @@ Partial Public Class SACECertificato2016
                             impianti(i).generazione(i_genM)(0).Item = New SACE2016.typeGeneratoreCombustione()
                             impianti(i).generazione(i_genM)(0).Item = generatoreSACE
                         Else
-                            If caldaia.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
+                            If caldaia.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                 Dim generatoreSACE = New SACE2016.typeScaldaAcquaGas()
                                 generatoreSACE.potenzaAusiliari = caldaia.PotenzaAusiliariElettrici
                                 impianti(i).generazione(i_genM)(0).Item = generatoreSACE
@@ -155,8 +155,8 @@ Partial Public Class SACECertificato2016
                     ' Both categories are read as clPompaDiCalore. A unit serving cooling is
                     ' exported as a refrigeration machine; otherwise it is exported as a heat
                     ' pump.
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas,
-                            clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Macchina_frigorifera
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO,
+                            clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         'POMPA DI CALORE A COMPRESSIONE ELETTRICA e ASSORB/ADSORB
                         Dim pompaDiCalore As clPompaDiCalore = centralet.generatori_XML(i_genM)
                         If pompaDiCalore.Serve_C Then
@@ -207,7 +207,7 @@ Partial Public Class SACECertificato2016
                             End If
                             ' Combinations not matched here leave tipologia at the value it
                             ' already has.
-                            If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.reversibile Then
+                            If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione Then
                                 If pompaDiCalore.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.alta_temperatura Then
                                     macchinaFRIG.tipologia = SACE2016.TypeMacchinaTipologia.Item4
                                 Else
@@ -216,7 +216,7 @@ Partial Public Class SACECertificato2016
                                     End If
                                 End If
                             Else
-                                If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.solo_caldo Then
+                                If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione Then
                                     ' The endothermic setting is applied first, so Item2 survives
                                     ' only when TipoFunzionamento is not high, medium or low
                                     ' temperature; otherwise the lines below overwrite it.
@@ -241,9 +241,9 @@ Partial Public Class SACECertificato2016
                             Select Case pompaDiCalore.FonteEnergia
                                 Case clPompaDiCalore.E_FonteEnergia.Aria
                                     PDC.fonteEnergetica = SACE2016.Pompaetipo.Item1
-                                Case clPompaDiCalore.E_FonteEnergia.Acqua_di_falda
+                                Case clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                                     PDC.fonteEnergetica = SACE2016.Pompaetipo.Item0
-                                Case clPompaDiCalore.E_FonteEnergia.Acqua_di_Superficie
+                                Case clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                                     PDC.fonteEnergetica = SACE2016.Pompaetipo.Item3
                                 Case clPompaDiCalore.E_FonteEnergia.Aria Or PDC.fonteEnergetica = SACE2016.Pompaetipo.Item2
                             End Select
@@ -284,7 +284,7 @@ Partial Public Class SACECertificato2016
 
                             ' Same type rules as for the refrigeration machine above, including
                             ' Item2 being overwritten by the temperature checks.
-                            If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.reversibile Then
+                            If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione Then
                                 If pompaDiCalore.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.alta_temperatura Then
                                     PDC.tipologia = SACE2016.TypepdctType.Item4
                                 Else
@@ -293,7 +293,7 @@ Partial Public Class SACECertificato2016
                                     End If
                                 End If
                             Else
-                                If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.solo_caldo Then
+                                If pompaDiCalore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione Then
                                     If pompaDiCalore.boolEndotermico Then
                                         PDC.tipologia = SACE2016.TypepdctType.Item2
                                     End If
@@ -308,7 +308,7 @@ Partial Public Class SACECertificato2016
                             End If
                             impianti(i).generazione(i_genM)(0).Item = PDC
                         End If
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.cogeneratore
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         Dim cog As clCogeneratori = centralet.generatori_XML(i_genM)
                         Dim cogenerazione = New SACE2016.typeCogeneratore()
                         cogenerazione.potenzaElettricaNominale = cog.Waux_Pn_Semp
@@ -340,13 +340,13 @@ Partial Public Class SACECertificato2016
                         statTeleriscaldamento.fattoreDiPerdita = teleriscaldamento.Kss
                         impianti(i).generazione(i_genM)(0).Item = statTeleriscaldamento
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                         Dim generatoreElettrico As clGeneratore_EnergiaElettrica = centralet.generatori_XML(i_genM)
 
                         ' Outside only-hot-water service, only resistance and electric-boiler
                         ' types set Item. Only-hot-water service exports an electric boiler with
                         ' no power data.
-                        If generatoreElettrico.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
+                        If generatoreElettrico.Servizio <> cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                             If generatoreElettrico.cmbTipoGeneratore = clGeneratore_EnergiaElettrica.E_TipoGeneratoreElettrico.Resistenza_Elettrica Then
 
                                 Dim generatoreSACE = New SACE2016.typeResistenzaElettrica()
@@ -358,7 +358,7 @@ Partial Public Class SACECertificato2016
                                 impianti(i).generazione(i_genM)(0).Item = generatoreSACE
                             End If
                         Else
-                            If generatoreElettrico.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS Then
+                            If generatoreElettrico.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                 Dim generatoreSACE = New SACE2016.typeCaldaiaElettrica()
                                 impianti(i).generazione(i_genM)(0).Item = generatoreSACE
                             End If
@@ -413,7 +413,7 @@ Partial Public Class SACECertificato2016
                         impianti(i).generazione(i_genM)(0).datiGeneratore.risultati.valoriMensili(i_genmese).energiaElettrica = dett.generatori_CALCOLO(i_genM).outH.Qaux_gn(i_genmese) / 3.6
 
                         'Qgn_in_PompaElettrica_o_GeneratoreElettrico() 'Energia fornita dalla Pompa 
-                        If (centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico) Then
+                        If (centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA) Then
                             'ACQUA CALDA SANITARIA (PRIORITARIO RISPETTO AL SOLO RISCALDAMENTO)
                             If centralet.Serve_W AndAlso dett.generatori_CALCOLO(i_genM).outH.Qgn_out(i_genmese) = 0 Then
                                 If dett.generatori_CALCOLO(i_genM).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(i_genmese) <> 0 Then
@@ -459,7 +459,7 @@ Partial Public Class SACECertificato2016
 
                             ' Same ratio and zero guard as in the heating branch, using hot-water
                             ' results only.
-                            If (centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico) Then
+                            If (centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA) Then
                                 If dett.generatori_CALCOLO(i_genM).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(i_genmese) <> 0 Then
                                     impianti(i).generazione(i_genM)(0).datiGeneratore.risultati.valoriMensili(i_genmese).efficienza = Format((dett.generatori_CALCOLO(i_genM).outW.Qgn_out(i_genmese) / dett.generatori_CALCOLO(i_genM).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(i_genmese)), "#,##0.00")
                                 End If
@@ -493,7 +493,7 @@ Partial Public Class SACECertificato2016
 
                                 ' Same ratio and zero guard as in the heating branch, using
                                 ' cooling results only.
-                                If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+                                If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                     If dett.generatori_CALCOLO(i_genM).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(i_genmese) <> 0 Then
                                         impianti(i).generazione(i_genM)(0).datiGeneratore.risultati.valoriMensili(i_genmese).efficienza = Format((dett.generatori_CALCOLO(i_genM).outC.Qgn_out(i_genmese) / dett.generatori_CALCOLO(i_genM).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(i_genmese)), "#,##0.00")
                                     End If
@@ -519,7 +519,7 @@ Partial Public Class SACECertificato2016
 
                 'Effettuo i calcoli annuali
                 If centralet.Serve_H Or (centralet.Serve_H And centralet.Serve_W) Then
-                    If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+                    If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                         ' This guard requires a positive seasonal input; when the input is zero or
                         ' less, the annual efficiency stays 0.
                         If dett.generatori_CALCOLO(i_genM).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
@@ -530,7 +530,7 @@ Partial Public Class SACECertificato2016
                     End If
                 Else
                     If centralet.Serve_SoloW Then
-                        If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+                        If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                             If dett.generatori_CALCOLO(i_genM).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                                 impianti(i).generazione(i_genM)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = Format((dett.generatori_CALCOLO(i_genM).outW.Qgn_out_Stagionale / dett.generatori_CALCOLO(i_genM).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale), "#,##0.00")
                             End If
@@ -539,7 +539,7 @@ Partial Public Class SACECertificato2016
                         End If
                     Else
                         If centralet.Serve_C Then
-                            If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Gas Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+                            If centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or centralet.generatori_XML(i_genM).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                 If dett.generatori_CALCOLO(i_genM).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                                     impianti(i).generazione(i_genM)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = Format((dett.generatori_CALCOLO(i_genM).outC.Qgn_out_Stagionale / dett.generatori_CALCOLO(i_genM).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale), "#,##0.00")
                                 End If

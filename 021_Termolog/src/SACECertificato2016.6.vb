@@ -24,7 +24,7 @@ Partial Public Class SACECertificato2016
 
         ' Structure types not handled here leave confineesterno and all counters unchanged.
         Select Case disp.tipoStrutt
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VerticaleTrasparente
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
                 Dim lfin As New TERMOLOG.Archivi.Elementi.Finestra
                 lfin.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura)
@@ -136,7 +136,7 @@ Partial Public Class SACECertificato2016
                 End If
                 ivetrata = ivetrata + 1
 
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VerticaleOpaca, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OrizzontaleOpaca
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
 
                 'SOLO STRUTTURA OPACA ed orizzontale
 
@@ -152,7 +152,7 @@ Partial Public Class SACECertificato2016
                 ' A TipoOpaca not listed below leaves tipo unassigned and StrutturaChiusuraOpaca
                 ' with no ids.
                 Select Case lopa.TipoOpaca
-                    Case Archivi.Elementi.Opaca.E_TIPO.Verticale, Archivi.Elementi.Opaca.E_TIPO.Porta
+                    Case Archivi.Elementi.Opaca.E_TIPO.PARETE, Archivi.Elementi.Opaca.E_TIPO.Porta
                         ' Vertical walls and doors share the same certificate type and the same
                         ' vertical lookup tables.
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.VerticaleOrizzontaleInferiore
@@ -160,7 +160,7 @@ Partial Public Class SACECertificato2016
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(lopa.Id)
 
-                    Case Archivi.Elementi.Opaca.E_TIPO.Orizzontale
+                    Case Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.Basamento
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = Me.TraduciOpacheBasamento(IDComboOpacheBasamento(lopa.Id))
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
@@ -173,7 +173,7 @@ Partial Public Class SACECertificato2016
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro(lopa.Id)
 
-                    Case Archivi.Elementi.Opaca.E_TIPO.superiore
+                    Case Archivi.Elementi.Opaca.E_TIPO.CASSONETTO
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.VerticaleOrizzontaleSuperiore
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = Me.TraduciOpacheVerticali(IDComboOpacheVerticali(lopa.Id))
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
@@ -250,7 +250,7 @@ Partial Public Class SACECertificato2016
 
             ' A precomputed component is always written as an opaque surface and advances iopaca,
             ' the same counter as other opaque structures.
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ComponentePrecalcolata
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 'la precalcolata è sempre opaca
 
                 'SOLO STRUTTURA OPACA ed orizzontale
@@ -266,7 +266,7 @@ Partial Public Class SACECertificato2016
                 confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca = New typeStrutturaChiusuraOpaca
                 ' A precomputed type not listed below leaves tipo unassigned.
                 Select Case lopa.Tipo
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.OpacaVerticale, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.OpacaVerticaleAggettante
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.VerticaleOrizzontaleInferiore
                         ' Precomputed components are looked up as Id + 100000 in the same tables
                         ' that opaque structures use with their plain Id. Opaque Ids must stay
@@ -276,7 +276,7 @@ Partial Public Class SACECertificato2016
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(idprecal)
 
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.OpacaOrizzontale
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.Basamento
                         Dim idprecal As Integer = lopa.Id + 100000
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = Me.TraduciOpacheBasamento(IDComboOpacheBasamento(idprecal))
@@ -284,14 +284,14 @@ Partial Public Class SACECertificato2016
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro(idprecal)
 
                     ' Overhanging horizontal components are written as Copertura, not Basamento.
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.OpacaSuperiore, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.OpacaOrizzontaleAggettante
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.Copertura
                         Dim idprecal As Integer = lopa.Id + 100000
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = Me.TraduciOpacheCopertura(IDComboOpacheCoperture(idprecal))
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro(idprecal)
 
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.OpacaVerticalePrevalenzaSuAltra
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         confineesterno.superficieOpaca(iopaca).tipo = Cert2016Tipo_Opaca.VerticaleOrizzontaleSuperiore
                         Dim idprecal As Integer = lopa.Id + 100000
                         confineesterno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = Me.TraduciOpacheVerticali(IDComboOpacheVerticali(idprecal))
@@ -353,7 +353,7 @@ Partial Public Class SACECertificato2016
                 Next
                 iopaca = iopaca + 1
 
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 ' A thermal bridge with zero linear transmittance adds no entry and leaves iponte
                 ' unchanged.
                 If disp.U = 0 Then Exit Sub
@@ -413,7 +413,7 @@ Partial Public Class SACECertificato2016
                 iponte = iponte + 1
 
             ' Horizontal transparent structures produce no entry and advance no counter.
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OrizzontaleTrasparente
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
 
         End Select
 

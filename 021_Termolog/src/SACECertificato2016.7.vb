@@ -39,7 +39,7 @@ Partial Public Class SACECertificato2016
         On Error Resume Next
         Select Case disp.tipoStrutt
             ' MURO
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.DISP_PARETE, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.DISP_PARETE_AMBIENTE_NON_CONDIZIONATO
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                 ' The upper bound is the running index, so the array grows by one element per
                 ' call. With iopaca = 2 it becomes three elements and the new entry sits at index
                 ' 2. Walls, ground floors and precalculated structures all share superficieOpaca
@@ -54,19 +54,19 @@ Partial Public Class SACECertificato2016
                 ' not listed leaves tipo and the closure ids unset, but the entry is still
                 ' recorded.
                 Select Case opaca.TipoOpaca
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PARETE, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.TAMPONATURA_CONTINUA
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PARETE, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PORTA
                         confineTerreno.superficieOpaca(iopaca).tipo = 0
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(opaca.Id))
                         ' If the Specified flag is not set to True, XmlSerializer leaves the
                         ' optional id out of the output.
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(opaca.Id)
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.CONFINANTE_TERRENO
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
                         confineTerreno.superficieOpaca(iopaca).tipo = 1
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento(opaca.Id))
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro(opaca.Id)
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.COPERTURA_PIANA, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.COPERTURA_INCLINATA
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.COPERTURA, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.SOFFITTO
                         confineTerreno.superficieOpaca(iopaca).tipo = 2
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture(opaca.Id))
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
@@ -98,7 +98,7 @@ Partial Public Class SACECertificato2016
                 iopaca += 1
                 Exit Sub
             ' PONTI TERMICI
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.DISP_TERRENO
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 Dim ponte As New TERMOLOG.Archivi.Elementi.PonteTermico
                 ponte.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False, Nothing)
 
@@ -144,7 +144,7 @@ Partial Public Class SACECertificato2016
                 End Select
                 iponte += 1
                 Exit Sub
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.DISP_P_PIANO_TERRA_NO_CANT
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 ReDim Preserve confineTerreno.superficieOpaca(iopaca)
                 confineTerreno.superficieOpaca(iopaca) = New Termolog.SACE2016.Cert2016DatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineTerrenoSuperficieOpaca
                 Dim pavimento As New TERMOLOG.Archivi.Elementi.Pavimento(prg, foldertemp)
@@ -179,7 +179,7 @@ Partial Public Class SACECertificato2016
 
                 iopaca += 1
                 Exit Sub
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.GENERICA_PRECALCOLATA
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                 ReDim Preserve confineTerreno.superficieOpaca(iopaca)
                 confineTerreno.superficieOpaca(iopaca) = New Termolog.SACE2016.Cert2016DatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineTerrenoSuperficieOpaca
@@ -189,24 +189,24 @@ Partial Public Class SACECertificato2016
                 confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca = New Termolog.SACE2016.typeStrutturaChiusuraOpaca
 
                 Select Case precalc.Tipo
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.VERTICALE, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.TRA_CONDIZIONATI
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         confineTerreno.superficieOpaca(iopaca).tipo = 0 ' verticale
                         ' Precalculated structures are looked up under their Id plus 100000, so Id
                         ' 7 is read at key 100007. Opaque walls use the plain Id.
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(precalc.Id + 100000))
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(precalc.Id + 100000)
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.DA_TERRENO_E_GARAGE
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         confineTerreno.superficieOpaca(iopaca).tipo = 1 ' basamento
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento(precalc.Id + 100000))
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro(precalc.Id + 100000)
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.ORIZZONTALE, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.TRA_RISCALDATO_NON_RISCALDATO_ORIZ
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                         confineTerreno.superficieOpaca(iopaca).tipo = 2 ' copertura
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture(precalc.Id + 100000))
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineTerreno.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro(precalc.Id + 100000)
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.INCLINATA
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         ' Inclined precalculated structures take tipo 3 but are looked up in the
                         ' vertical closure dictionaries.
                         confineTerreno.superficieOpaca(iopaca).tipo = 3 ' inclinata

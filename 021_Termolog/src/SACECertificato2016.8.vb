@@ -17,7 +17,7 @@ Partial Public Class SACECertificato2016
         trasmissione.confineInterno(iopaca) = New Cert2016DatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneSuperficieOpaca()
         ' Select Case True runs only the first case whose condition holds.
         Select Case True
-            Case disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTT_CHIUS_OP
+            Case disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Dim o As New Archivi.Elementi.Opaca()
                 ' The database path is built from foldertemp, so that field must be set before
                 ' this runs.
@@ -26,14 +26,14 @@ Partial Public Class SACECertificato2016
                 ' tipo codes: 0 for vertical walls and pillars, 1 for basement, 2 for ceiling
                 ' and roof, 3 for floor.
                 Select Case o.TipoOpaca
-                    Case Archivi.Elementi.Opaca.E_TIPO.VERTICALE, Archivi.Elementi.Opaca.E_TIPO.PILASTRO
+                    Case Archivi.Elementi.Opaca.E_TIPO.PARETE, Archivi.Elementi.Opaca.E_TIPO.PILASTRO
                         trasmissione.confineInterno(iopaca).tipo = 0
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(o.Id))
                         ' Setting the Specified flag makes the XML serializer write the ID
                         ' field. Without it, the value is left out of the output.
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(o.Id)
-                    Case Archivi.Elementi.Opaca.E_TIPO.BASAMENTO
+                    Case Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
                         trasmissione.confineInterno(iopaca).tipo = 1
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento(o.Id))
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
@@ -73,7 +73,7 @@ Partial Public Class SACECertificato2016
                 p.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, Nothing)
                 trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca = New typeStrutturaChiusuraOpaca()
                 Select Case p.Tipo
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PREC_VERT, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PREC_PILASTRO
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         ' strutture verticali
                         trasmissione.confineInterno(iopaca).tipo = 0
                         ' Precalculated ids are shifted by 100000 before the combo lookups, so
@@ -82,19 +82,19 @@ Partial Public Class SACECertificato2016
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(p.Id + 100000))
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro(p.Id + 100000)
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PREC_BASAMENTO
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         ' strutture basamento
                         trasmissione.confineInterno(iopaca).tipo = 1
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento(p.Id + 100000))
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro(p.Id + 100000)
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PREC_COPERTURA, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PREC_SOFFITTO
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                         ' strutture orizzontali
                         trasmissione.confineInterno(iopaca).tipo = 2
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture(p.Id + 100000))
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro(p.Id + 100000)
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PREC_PAVIMENTO
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         ' strutture orizzontali
                         trasmissione.confineInterno(iopaca).tipo = 3
                         trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali(p.Id + 100000))

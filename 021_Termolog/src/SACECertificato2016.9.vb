@@ -95,22 +95,22 @@ Partial Public Class SACECertificato2016
                 ' lookup tables. Any other TipoOpaca leaves tipo at its default and the structure
                 ' fields empty.
                 Select Case tml.TipoOpaca
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.VERTICALE, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.LAVAGGIA
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PARETE, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PORTA
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 0
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali.Item(tml.Id))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro.Item(tml.Id)
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.BASAMENTO
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 1
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento.Item(tml.Id))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro.Item(tml.Id)
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.COPERTURA, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.SPIOVENTE
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.COPERTURA, TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.SOFFITTO
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 2
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture.Item(tml.Id))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro.Item(tml.Id)
-                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.CONFINANTE_MURO
+                    Case TERMOLOG.Archivi.Elementi.Opaca.E_TIPO.CASSONETTO
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 3
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali.Item(tml.Id))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
@@ -136,7 +136,7 @@ Partial Public Class SACECertificato2016
                 confineambienteclimatizzato.superficieOpaca(iopaca).idAmbienteConfinante = "Ambienti Climatizzati " & idlcondizionato
                 iopaca += 1
             ' This structure type is read as a precalculated element, not as an opaque one.
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SOFFITTO_CON_DUE_VERSI
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
                 confineambienteclimatizzato.superficieOpaca(iopaca) = New Cert2016DatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca
                 Dim tml As New TERMOLOG.Archivi.Elementi.Precalcolata
@@ -145,7 +145,7 @@ Partial Public Class SACECertificato2016
 
                 ' This uses the same tipo codes and lookup tables as the opaque elements above.
                 Select Case tml.Tipo
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.VERTICALE, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.LAVAGGIA
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 0
                         ' Precalculated elements are looked up under Id + 100000, for example Id
                         ' 12 gives 100012. The tables must have been filled with the same offset,
@@ -153,17 +153,17 @@ Partial Public Class SACECertificato2016
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali.Item(tml.Id + 100000))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureVerticaliOpache = IDComboOpacheVerticaliAltro.Item(tml.Id + 100000)
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.BASAMENTO
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 1
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamento = TraduciOpacheBasamento(IDComboOpacheBasamento.Item(tml.Id + 100000))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureBasamentoSpecified = True
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureBasamento = IDComboOpacheBasamentoAltro.Item(tml.Id + 100000)
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SPIOVENTE
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 2
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpache = TraduciOpacheCopertura(IDComboOpacheCoperture.Item(tml.Id + 100000))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureCoperturaOpacheSpecified = True
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.AltroChiusureCoperturaOpache = IDComboOpacheCopertureAltro.Item(tml.Id + 100000)
-                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CONFINANTE_MURO
+                    Case TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 3
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpache = TraduciOpacheVerticali(IDComboOpacheVerticali.Item(tml.Id + 100000))
                         confineambienteclimatizzato.superficieOpaca(iopaca).StrutturaChiusuraOpaca.IDChiusureVerticaliOpacheSpecified = True
@@ -261,7 +261,7 @@ Partial Public Class SACECertificato2016
                 ' The counter still advances when no category matched.
                 iponte += 1
             ' A shaft adds no entry and moves no counter.
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.CAVEDIO
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 'NON INSERITO DA NOI
 
         End Select

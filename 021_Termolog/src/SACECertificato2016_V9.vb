@@ -212,11 +212,11 @@ Partial Public Class SACECertificato2016
             Select Case c.Categoria
                 Case Archivi.clCombustibile.E_CATEGORIA.Aria_ambiente
                     Return 24
-                Case Archivi.clCombustibile.E_CATEGORIA.BIOLIQUIDI
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 27
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS
+                Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
                     Return 25
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS_DA_GASIFICAZIONE
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 27
                 Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO
                     Return 28
@@ -224,9 +224,9 @@ Partial Public Class SACECertificato2016
                     Return 23
                 Case Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                     Return 35
-                Case Archivi.clCombustibile.E_CATEGORIA.OLIO_VEGETALE
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 26
-                Case Archivi.clCombustibile.E_CATEGORIA.PELLET_LEGNA_ALTRA_BIOMAS
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
                     Return 29
                 Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
                     Return 1
@@ -251,14 +251,14 @@ Partial Public Class SACECertificato2016
 
             Select Case c.Categoria
                 Case Archivi.clCombustibile.E_CATEGORIA.Aria_ambiente : Return 3
-                Case Archivi.clCombustibile.E_CATEGORIA.BIOLIQUIDI : Return 6
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS : Return 4
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS_DA_GASIFICAZIONE : Return 6
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa : Return 6
+                Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale : Return 4
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa : Return 6
                 Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO : Return 7
                 Case Archivi.clCombustibile.E_CATEGORIA.GPL : Return 2
                 Case Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE : Return 14
-                Case Archivi.clCombustibile.E_CATEGORIA.OLIO_VEGETALE : Return 5
-                Case Archivi.clCombustibile.E_CATEGORIA.PELLET_LEGNA_ALTRA_BIOMAS : Return 8
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa : Return 5
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida : Return 8
                 Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica : Return 1
                 Case Archivi.clCombustibile.E_CATEGORIA.Altro : Return 1
                 Case Else : Return 3
@@ -282,11 +282,11 @@ Partial Public Class SACECertificato2016
             Select Case c.Categoria
                 Case Archivi.clCombustibile.E_CATEGORIA.Aria_ambiente 'pompa di calore
                     Return 37
-                Case Archivi.clCombustibile.E_CATEGORIA.BIOLIQUIDI
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 40
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS
+                Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
                     Return 38
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS_DA_GASIFICAZIONE
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 40
                 Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO
                     Return 41
@@ -294,9 +294,9 @@ Partial Public Class SACECertificato2016
                     Return 36
                 Case Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                     Return 48
-                Case Archivi.clCombustibile.E_CATEGORIA.OLIO_VEGETALE
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 39
-                Case Archivi.clCombustibile.E_CATEGORIA.PELLET_LEGNA_ALTRA_BIOMAS
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
                     Return 42
                 Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica 'potrebbe essere effetto joule
                     Return 1
@@ -324,11 +324,11 @@ Partial Public Class SACECertificato2016
             Select Case c.Categoria
                 Case Archivi.clCombustibile.E_CATEGORIA.Aria_ambiente 'pompa di calore
                     Return 16
-                Case Archivi.clCombustibile.E_CATEGORIA.BIOLIQUIDI
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 6
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS
+                Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
                     Return 17
-                Case Archivi.clCombustibile.E_CATEGORIA.GAS_DA_GASIFICAZIONE
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 6
                 Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO
                     Return 7
@@ -336,9 +336,9 @@ Partial Public Class SACECertificato2016
                     Return 15
                 Case Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                     Return 14
-                Case Archivi.clCombustibile.E_CATEGORIA.OLIO_VEGETALE
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Return 5
-                Case Archivi.clCombustibile.E_CATEGORIA.PELLET_LEGNA_ALTRA_BIOMAS
+                Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
                     Return 8
                 Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica 'potrebbe essere effetto joule
                     Return 1

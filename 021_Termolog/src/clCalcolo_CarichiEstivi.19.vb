@@ -874,7 +874,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         Select Case struttFisica.Tipo
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Struttura_Opaca
                 Select Case struttFisica.TipoOpaca
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete_esterna, Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete_adiacente_non_riscaldata, Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete_contro_terra
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE, Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE, Archivi.clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
                         neiCalcoli_Escursione_E_Temperatura = False
                 End Select
         End Select

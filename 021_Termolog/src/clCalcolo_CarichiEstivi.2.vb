@@ -158,7 +158,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         ' see partly filled tables.
         On Error Resume Next
         ZoneRiscaldate_conRAFF = New clCollezione_ZoneRiscaldate(Me.progettoCorrente, folderTemp, False)
-        ZoneRiscaldate_conRAFF.RetrieveFromDB_CalcoloProgetto_C(clCollezione_ZoneRiscaldate.E_FILTRO.Senza_N_zona_0, Me.Edificio, "", True, True)
+        ZoneRiscaldate_conRAFF.RetrieveFromDB_CalcoloProgetto_C(clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Me.Edificio, "", True, True)
 
         Lettura_CSV_DatiMeteo_StazioneMeteo()
 

@@ -237,11 +237,11 @@ Partial Public Class clCalcolo_CarichiEstivi
                     ' Residential single-family 0.8, multi-family and collective 0.5, sports 0.85,
                     ' every other class 1.0.
                     Select Case ZONA.Classificazione
-                        Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.RU1_Residenziale_Monofamigliare
+                        Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
                             ElemLoc_prgr.coeff_occ_Contemporaneita = 0.8
-                        Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.RU2_Residenziale_MultiFamigliare, TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.RU4_Residenziale_Collettiva
+                        Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1, TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
                             ElemLoc_prgr.coeff_occ_Contemporaneita = 0.5
-                        Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E7_NON_Residenziale_Sportiva
+                        Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_6_2
                             ElemLoc_prgr.coeff_occ_Contemporaneita = 0.85
                         Case Else
                             ElemLoc_prgr.coeff_occ_Contemporaneita = 1.0

@@ -34,7 +34,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
         Select Case locale.cmbTipoAttivita
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Ufficio
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_lavoro_leggero
 
                 Select Case TAmb
 
@@ -74,7 +74,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Banca
+            Case clLocale_11300.E_TIPO_ATTIVITA.In_piedi_lavoro_leggero_camminare_lento
 
                 Select Case TAmb
 
@@ -110,7 +110,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Caffe_Hotel_Ristorante
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_mangiando
 
                 Select Case TAmb
 
@@ -146,7 +146,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Hotel_RSA
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_in_lavoro_molto_leggero
 
                 Select Case TAmb
 
@@ -182,7 +182,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Ospedale_Clinica_Casa_di_Riposo
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_in_riposo
 
                 Select Case TAmb
 
@@ -218,7 +218,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Ginnastica
+            Case clLocale_11300.E_TIPO_ATTIVITA.Lavoro_molto_pesante_atletica
 
                 Select Case TAmb
 
@@ -254,7 +254,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Negozi_supermarket
+            Case clLocale_11300.E_TIPO_ATTIVITA.In_piedi_lavoro_leggero_camminare_lento
 
                 Select Case TAmb
 
@@ -291,7 +291,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                 End Select
 
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Fabbrica_leggero
+            Case clLocale_11300.E_TIPO_ATTIVITA.Lavoro_leggero_al_banco
 
                 Select Case TAmb
 
@@ -327,7 +327,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Fabbrica_pesante
+            Case clLocale_11300.E_TIPO_ATTIVITA.Lavoro_pesante
 
                 Select Case TAmb
 
@@ -407,7 +407,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
         Select Case locale.cmbTipoAttivita
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Ufficio
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_lavoro_leggero
 
                 Select Case TAmb
 
@@ -445,7 +445,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Banca
+            Case clLocale_11300.E_TIPO_ATTIVITA.In_piedi_lavoro_leggero_camminare_lento
 
                 Select Case TAmb
 
@@ -481,7 +481,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Caffe_Hotel_Ristorante
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_mangiando
 
                 Select Case TAmb
 
@@ -517,7 +517,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Hotel_RSA
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_in_lavoro_molto_leggero
 
                 Select Case TAmb
 
@@ -553,7 +553,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Ospedale_Clinica_Casa_di_Riposo
+            Case clLocale_11300.E_TIPO_ATTIVITA.Seduto_in_riposo
 
                 Select Case TAmb
 
@@ -589,7 +589,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Ginnastica
+            Case clLocale_11300.E_TIPO_ATTIVITA.Lavoro_molto_pesante_atletica
 
                 Select Case TAmb
 
@@ -625,7 +625,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Negozi_supermarket
+            Case clLocale_11300.E_TIPO_ATTIVITA.In_piedi_lavoro_leggero_camminare_lento
 
                 Select Case TAmb
 
@@ -661,7 +661,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Fabbrica_leggero
+            Case clLocale_11300.E_TIPO_ATTIVITA.Lavoro_leggero_al_banco
 
                 Select Case TAmb
 
@@ -697,7 +697,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                 End Select
 
-            Case clLocale_11300.E_TIPO_ATTIVITA.Fabbrica_pesante
+            Case clLocale_11300.E_TIPO_ATTIVITA.Lavoro_pesante
 
                 Select Case TAmb
 
@@ -846,11 +846,11 @@ Partial Public Class clCalcolo_CarichiEstivi
                                     ' earlier value for the hour is replaced. Example: SUtile 50
                                     ' at high density gives 40 * 50 = 2000. A density value other
                                     ' than these two leaves the hour unchanged.
-                                    Case clLocale_11300.E_DENSITA.Elevato_Darea
+                                    Case clLocale_11300.E_DENSITA.Elevata
                                         If AbilitaTXT Then swrScrivi.WriteLine("Valutazione forfettaria - Densità elevata")
                                         'Densita’ elevata
                                         _OUT.Fi_int_sen_macch(t) = 40 * loc.SUtile
-                                    Case clLocale_11300.E_DENSITA.Bassa_Dbassa
+                                    Case clLocale_11300.E_DENSITA.Bassa
                                         If AbilitaTXT Then swrScrivi.WriteLine("Valutazione forfettaria - Densità bassa")
                                         'Densita’ bassa
                                         _OUT.Fi_int_sen_macch(t) = 20 * loc.SUtile
@@ -947,7 +947,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                                 For Each T_ill As clLocale_11300.STRUCT_ILLUMINAZIONE In _OUT.lista_ill
 
                                     Select Case T_ill.Tipologia
-                                        Case clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.al_Fluorescente
+                                        Case clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza
                                             ' Fluorescent fittings count at 1.25 times their
                                             ' absorbed power. Example: 10 lamps of 36 give 1.25 *
                                             ' 10 * 36 = 450. Every other type counts at 1.0.
@@ -971,7 +971,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                                 If AbilitaTXT Then swrScrivi.WriteLine("Valutazione forfettaria")
 
                                 Select Case loc.cmbIll_Densita
-                                    Case clLocale_11300.E_DENSITA.Elevato_Darea
+                                    Case clLocale_11300.E_DENSITA.Elevata
                                         'Densita’ elevata
                                         If AbilitaTXT Then swrScrivi.WriteLine("Valutazione forfettaria - Densità elevata")
                                         ' Assigned, not added. Example: SUtile 50 gives 20 * 50 =
@@ -979,7 +979,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                                         ' density value other than these two leaves the hour
                                         ' unchanged.
                                         _OUT.Fi_int_sen_ill(t) = 20 * loc.SUtile
-                                    Case clLocale_11300.E_DENSITA.Bassa_Dbassa
+                                    Case clLocale_11300.E_DENSITA.Bassa
                                         'Densita’ bassa
                                         If AbilitaTXT Then swrScrivi.WriteLine("Valutazione forfettaria - Densità bassa")
                                         _OUT.Fi_int_sen_ill(t) = 12 * loc.SUtile

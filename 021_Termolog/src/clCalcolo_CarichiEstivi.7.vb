@@ -43,7 +43,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                     Select Case Dispersione.tipoStrutt
                         ' Windows are not handled here; their gains are computed in
                         ' Rientrate_di_calore_per_irraggiamento_SERRAMENTI.
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaco, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ponteTermico01
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                             If Con_Accumulo Then
                                 outDispersione_PRO_C = Dispersione.outPRO_C_Con_Accumulo
                             Else
@@ -54,7 +54,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                             ' on lower-cased strings. Any Verso other than outdoors goes to Case
                             ' Else, where only unheated zones and sunspaces contribute.
                             Select Case Dispersione.Verso.ToLower
-                                Case VERSO_DaEnumAStringa(E_VERSO.AMBIENTE_ESTERNO).ToLower
+                                Case VERSO_DaEnumAStringa(E_VERSO.ESTERNO).ToLower
 
                                     If AbilitaTXT Then
                                         swrScrivi.WriteLine("Zona riscaldata " & zna.Descrizione & " - Locale: " & Locale.Descrizione)
@@ -227,7 +227,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         End If
 
         ' Computed once outside the loops; the comparison below also ignores case.
-        Dim Verso_AmbienteEsterno As String = VERSO_DaEnumAStringa(E_VERSO.AMBIENTE_ESTERNO).ToLower
+        Dim Verso_AmbienteEsterno As String = VERSO_DaEnumAStringa(E_VERSO.ESTERNO).ToLower
 
         For Each zOEstreSolari_Ext_conFinestra As Termolog.Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate_conRAFF
             For Each Locale_conFinestra As Termolog.Archivi.Edificio.clLocale_11300 In zOEstreSolari_Ext_conFinestra.collLocali
@@ -254,22 +254,22 @@ Partial Public Class clCalcolo_CarichiEstivi
                         ' ostacoloPresente reports it for the project month.
                         For iApp As Integer = 0 To ObStrSenzaFin.collApporti.Count - 1
                             Select Case ObStrSenzaFin.collApporti(iApp).tipoApporto
-                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                                     If ObStrSenzaFin.collApporti(iApp).Angolo > Angolo_AggOrizzontale Then
                                         Angolo_AggOrizzontale = ObStrSenzaFin.collApporti(iApp).Angolo
                                         ApportoSolare_AggettoOrizzontale_Alto = ObStrSenzaFin.collApporti(iApp)
                                     End If
-                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale_Destro
+                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                                     If ObStrSenzaFin.collApporti(iApp).Angolo > Angolo_AggVert_Dx Then
                                         Angolo_AggVert_Dx = ObStrSenzaFin.collApporti(iApp).Angolo
                                         ApportoSolare_AggettoVert_Destro = ObStrSenzaFin.collApporti(iApp)
                                     End If
-                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.AggettoVerticale_Sinistro
+                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                                     If ObStrSenzaFin.collApporti(iApp).Angolo > Angolo_AggVert_Sx Then
                                         Angolo_AggVert_Sx = ObStrSenzaFin.collApporti(iApp).Angolo
                                         ApportoSolare_AggettoVert_Sinistro = ObStrSenzaFin.collApporti(iApp)
                                     End If
-                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.Lanterna, Archivi.clApportoSolare.e_TIPOAPPORTO.OstruzioneEsterna
+                                Case Archivi.clApportoSolare.e_TIPOAPPORTO.ALBERO, Archivi.clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                                     If ObStrSenzaFin.collApporti(iApp).Angolo > Angolo_OstrEst Then
                                         If Archivi.Edificio.clDispersione_11300.ostacoloPresente(progettoCorrente.CarichiEstivi_mese, ObStrSenzaFin.collApporti(iApp)) Then
                                             Angolo_OstrEst = ObStrSenzaFin.collApporti(iApp).Angolo

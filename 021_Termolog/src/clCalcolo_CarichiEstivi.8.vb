@@ -34,11 +34,11 @@ Partial Public Class clCalcolo_CarichiEstivi
         ' If the prevailing type matches none of the three cases, valore keeps its default of 0
         ' and the factor returned is 0.
         Select Case locale.TipoPrevalente_Ill
-            Case clLocale_11300.E_TIPO_PREVALENTE_ILLUMINAZIONE.Ll_LEGGERO
+            Case clLocale_11300.E_TIPO_PREVALENTE_ILLUMINAZIONE.Lampade_fluorescenti
                 valore = function_Tabella_3_22_A(locale.outPRO_C_Con_Accumulo.PesoPavimento, nOraDallaPrimaAccensione)
-            Case clLocale_11300.E_TIPO_PREVALENTE_ILLUMINAZIONE.ML_MEDIO_PESANTE
+            Case clLocale_11300.E_TIPO_PREVALENTE_ILLUMINAZIONE.Lampade_incassate
                 valore = function_Tabella_3_22_B(locale.outPRO_C_Con_Accumulo.PesoPavimento, nOraDallaPrimaAccensione)
-            Case clLocale_11300.E_TIPO_PREVALENTE_ILLUMINAZIONE.P_PESANTE
+            Case clLocale_11300.E_TIPO_PREVALENTE_ILLUMINAZIONE.Lampade_in_soffitto
                 valore = function_Tabella_3_22_C(locale.outPRO_C_Con_Accumulo.PesoPavimento, nOraDallaPrimaAccensione)
         End Select
         function_fattoreAccumulo_Ill = valore
@@ -57,14 +57,14 @@ Partial Public Class clCalcolo_CarichiEstivi
 
         ' Only the 24, 16 and 12 hour settings have tables; any other value leaves valore at 0.
         Select Case progettoCorrente.CarichiEstivi_hFunz
-            Case Archivi.clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.h24
+            Case Archivi.clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._24
                 'Vedi norma Tabella 3.17, 3.18 con ombreggiamento
                 If boolSenzaSchermaturaMobile Then
                     valore = function_Tabella_3_18_24ORE_SENZA(function_DaDirezione_Enumerativo(disp), locale.outPRO_C_Con_Accumulo.PesoPavimento, nOra_da0a23)
                 Else
                     valore = function_Tabella_3_17_24ORE_CON(function_DaDirezione_Enumerativo(disp), locale.outPRO_C_Con_Accumulo.PesoPavimento, nOra_da0a23)
                 End If
-            Case Archivi.clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.h16 'ESEMPIO RIFERIMENTO TABELLA ν = 0,250
+            Case Archivi.clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._16 'ESEMPIO RIFERIMENTO TABELLA ν = 0,250
                 'Vedi norma Tabella 3.19, 3.20 con ombreggiamento
                 If boolSenzaSchermaturaMobile Then
                     valore = function_Tabella_3_20_16ORE_SENZA(function_DaDirezione_Enumerativo(disp), locale.outPRO_C_Con_Accumulo.PesoPavimento, nOra_da0a23)
@@ -72,7 +72,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                     valore = function_Tabella_3_19_16ORE_CON(function_DaDirezione_Enumerativo(disp), locale.outPRO_C_Con_Accumulo.PesoPavimento, nOra_da0a23)
                 End If
-            Case Archivi.clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.h12 'ESEMPIO RIFERIMENTO TABELLA ν = 0,500
+            Case Archivi.clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._12 'ESEMPIO RIFERIMENTO TABELLA ν = 0,500
                 'Vedi norma Tabella 3.21 con ombreggiamento
                 If boolSenzaSchermaturaMobile Then
                     valore = function_Tabella_3_21_12ORE_SENZA(function_DaDirezione_Enumerativo(disp), locale.outPRO_C_Con_Accumulo.PesoPavimento, nOra_da0a23)
@@ -116,7 +116,7 @@ Partial Public Class clCalcolo_CarichiEstivi
 
                     ' Only dispersions whose Verso equals the "su" value, compared without regard
                     ' to case, contribute.
-                    If (disp.Verso.ToLower <> VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.su).ToLower) Then GoTo NextDisp
+                    If (disp.Verso.ToLower <> VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.ESTERNO).ToLower) Then GoTo NextDisp
 
                     If (Con_Accumulo) Then
                         outDisp_PRO_C = disp.outPRO_C_Con_Accumulo
@@ -358,7 +358,7 @@ Continuo:
                             End If
                         ' Only perimeter and bordering walls are loaded; other structure types are
                         ' not put in any dictionary.
-                        Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.ParetePerimetrale, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Confinante
+                        Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                             If (Not dictionaryOPACHE.ContainsKey(disp.IDStruttura)) Then
                                 Dim opa As New Archivi.Elementi.Opaca(progettoCorrente, folderTemp)
                                 opa.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(folderTemp), disp.IDStruttura, False, Nothing)
@@ -376,10 +376,10 @@ Continuo:
     ''' </summary>
     Private Sub Involucro()
         On Error Resume Next
-        Dim cosaCalc As E_COSA_CALCOLO = Archivi.ClGlobal.E_COSA_CALCOLO.DaMenu
-        Dim comeCalcINV As E_COME_CALCOLO_INVOLUCRO = Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.Semplificata
+        Dim cosaCalc As E_COSA_CALCOLO = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
+        Dim comeCalcINV As E_COME_CALCOLO_INVOLUCRO = Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO
         'come si calcola
-        istanzaINVOLUCRO = New clInvolucro_2017(Edificio, progettoCorrente, folderTemp, "", E_QUANTO_CALCOLO.calcolo_normale, cosaCalc, comeCalcINV)
+        istanzaINVOLUCRO = New clInvolucro_2017(Edificio, progettoCorrente, folderTemp, "", E_QUANTO_CALCOLO.Tutto, cosaCalc, comeCalcINV)
         istanzaINVOLUCRO.CaricaDati_e_Calcola(Nothing)
     End Sub
 End Class

@@ -37,7 +37,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                 Dim sommaPavimentiCoperture As Double = 0
                 For Each Dispers As Edificio.clDispersione_11300 In Locale.collDispersioni
                     Select Case Dispers.tipoStrutt
-                        Case clProprietaProgetto.E_TIPO_STRUTTURA.PARETEOPACA
+                        Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Dim strutturaSTRUTTURE As clProprietaProgetto.STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.RecuperaStruttura(Dispers.tipoStrutt, Dispers.IDStruttura, False)
                             Dim opaca As Archivi.Elementi.Opaca = Me.dictionaryOPACHE(Dispers.IDStruttura)
                             Select Case strutturaSTRUTTURE.TipoOpaca
@@ -45,12 +45,12 @@ Partial Public Class clCalcolo_CarichiEstivi
                                     ' Verso is matched as lowercased text, so case does not
                                     ' matter. Walls with any other Verso add nothing.
                                     Select Case Dispers.Verso.ToLower
-                                        Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.AMBESTERNO).ToLower
+                                        Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower
                                             sommaParetiVsEsterno += opaca.MassaTotale(False)
-                                        Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.VERSOZONANOTRATTATA).ToLower
+                                        Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToLower
                                             sommaParetiVsLocaleinternoAllaZona += opaca.MassaTotale(False)
                                     End Select
-                                Case clProprietaProgetto.E_TIPO_OPACA.SOLAIOICOPERTURA, clProprietaProgetto.E_TIPO_OPACA.SOLAIOINTERNO, clProprietaProgetto.E_TIPO_OPACA.SOLAIOVSAMBENTENONRISCALDATO
+                                Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA, clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO, clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                                     sommaPavimentiCoperture += opaca.MassaTotale(False)
                             End Select
                             ' Resetting opaca and strutturaSTRUTTURE matters because a VB local

@@ -324,7 +324,7 @@ Public Class clDatabase
 
         ' All heated zones are loaded so they can be compared with the distinct GUIDs in the
         ' table.
-        collzr.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.TUTTI, ClGlobal.edificio, "", False, False, False)
+        collzr.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
         '
         Dim guids As New List(Of String)
         dbcommand.CommandText = "SELECT DISTINCT GUID FROM ZoneRiscaldate"
@@ -732,9 +732,9 @@ Public Class clDatabase
         ' Within each service, a direct flow GUID must appear only once across all locali. Later
         ' copies get a new GUID. For example, if locali 1 and 2 both use X for Immissione, locale
         ' 2 gets a fresh one. The same GUID under two different services is left alone.
-        df.Add(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Mantenimento, New List(Of String))
-        df.Add(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estrazione, New List(Of String))
-        df.Add(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Immissione, New List(Of String))
+        df.Add(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, New List(Of String))
+        df.Add(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, New List(Of String))
+        df.Add(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento, New List(Of String))
         Dim collzonavent As clLocale_Ventilazione_Collezione_Servizio
         Dim haduplicati As Boolean
         '
@@ -785,7 +785,7 @@ Public Class clDatabase
             ' "", so a missing GUIDCentrale also matches.
             If edificio.Accumuli(i).GUIDCentrale = "" Then
                 'correggo
-                edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito
+                edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.NonDefinito
             End If
 
             ' daccumuli keeps the GUID of the first tank for each lower-case name.
@@ -794,7 +794,7 @@ Public Class clDatabase
                 daccumuli.Add(nomead, edificio.Accumuli(i).GUID)
             End If
             '
-            If edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF Then
+            If edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                 ' Cooling tanks are capped at Teta_s 26.
                 If edificio.Accumuli(i).Teta_s > 26 Then
                     edificio.Accumuli(i).Teta_s = 26
@@ -853,10 +853,10 @@ Public Class clDatabase
                         '
                         asstrovato = True
                         '
-                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.solare_termico
+                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.SolareTermico
                         'asergmento i valori dell'impianto all'accumulo
                         If si.boolServoH And si.boolServoW Then
-                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             edificio.Accumuli(i).GUID_SI_H = si.GUID_SI_H
                             edificio.Accumuli(i).GUID_SI_W = si.GUID_SI_W
                             edificio.Accumuli(i).GUID_SI_C = ""
@@ -864,7 +864,7 @@ Public Class clDatabase
                                 associchiave.Add(edificio.Accumuli(i).GUID, edificio.Accumuli(i).GUID)
                             End If
                         ElseIf si.boolServoH And Not si.boolServoW Then
-                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                             edificio.Accumuli(i).GUID_SI_H = si.GUID_SI_H
                             edificio.Accumuli(i).GUID_SI_W = ""
                             edificio.Accumuli(i).GUID_SI_C = ""
@@ -872,7 +872,7 @@ Public Class clDatabase
                                 associchiave.Add(edificio.Accumuli(i).GUID, edificio.Accumuli(i).GUID)
                             End If
                         ElseIf Not si.boolServoH And si.boolServoW Then
-                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             edificio.Accumuli(i).GUID_SI_H = ""
                             edificio.Accumuli(i).GUID_SI_W = si.GUID_SI_W
                             edificio.Accumuli(i).GUID_SI_C = ""
@@ -891,7 +891,7 @@ Public Class clDatabase
                             If si.boolServoW And si.boolServoH Then
                                 If collCentraleTermica(J).Serve_H And collCentraleTermica(J).Serve_W Then
                                     If collCentraleTermica(J).GUID_SI_H = si.GUID_SI_H And collCentraleTermica(J).GUID_SI_W = si.GUID_SI_W Then
-                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Centrale
                                         edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                         dicstaccumuli_idcentrale.Add(collCentraleTermica(J).GUID, J)
                                         Exit For
@@ -902,7 +902,7 @@ Public Class clDatabase
                             If si.boolServoH And Not si.boolServoW Then
                                 If collCentraleTermica(J).Serve_H And Not collCentraleTermica(J).Serve_W Then
                                     If collCentraleTermica(J).GUID_SI_H = si.GUID_SI_H Then
-                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Centrale
                                         edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                         dicstaccumuli_idcentrale.Add(collCentraleTermica(J).GUID, J)
                                         Exit For
@@ -913,7 +913,7 @@ Public Class clDatabase
                             If si.boolServoW And Not si.boolServoH Then
                                 If Not collCentraleTermica(J).Serve_H And collCentraleTermica(J).Serve_W Then
                                     If collCentraleTermica(J).GUID_SI_W = si.GUID_SI_W Then
-                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Centrale
                                         edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                         dicstaccumuli_idcentrale.Add(collCentraleTermica(J).GUID, J)
                                         Exit For
@@ -933,15 +933,15 @@ Public Class clDatabase
                     Dim asso As New cl_Accumulo
                     '
                     If si.boolServoH And si.boolServoW Then
-                        asso.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                        asso.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         asso.GUID_SI_H = si.GUID_SI_H
                         asso.GUID_SI_W = si.GUID_SI_W
                         '
                     ElseIf si.boolServoH And Not si.boolServoW Then
-                        asso.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                        asso.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         asso.GUID_SI_H = si.GUID_SI_H
                     Else
-                        asso.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                        asso.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         asso.GUID_SI_W = si.GUID_SI_W
                     End If
                     ' The default tank name uses the count before the add, so with 3 tanks it is
@@ -952,7 +952,7 @@ Public Class clDatabase
                     asso.VolumeAccumulo = 500
                     asso.TStoccaggio = 45
 
-                    asso.Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                    asso.Tipo = cl_Accumulo.E_TIPO.Centrale
                     si.GUID_ACCUMULO = asso.GUID
                     edificio.Accumuli.Add(asso)
                     ricrea = True
@@ -1056,13 +1056,13 @@ Public Class clDatabase
                         'se il testo del gene è stato modificato salva su XML
                         If aTextOLD <> gen.Combustibile Then
                             Select Case gen.categoria
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                     CType(gen, clGeneratore_Biomassa).SalvaXML(gen.GUID_XML)
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_O_COMBUSTIBILE_FOSSILE
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                     CType(gen, clGeneratore_Gas_CombustibileFossile).SalvaXML(gen.GUID_XML)
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PRODUZIONE_ELETTRICA
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                     CType(gen, clGeneratore_EnergiaElettrica).SalvaXML(gen.GUID_XML)
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                                 Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                                     CType(gen, clTeleriscaldamento).SalvaXML(gen.GUID_XML)
@@ -1071,24 +1071,24 @@ Public Class clDatabase
                         End If
                     End If
                     '
-                    If gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_CENTRALIZZATA OrElse gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS_CENTRALIZZATA Then
+                    If gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H OrElse gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                         'generatore problematico per bug
                         Select Case gen.Servizio
                             ' The CENTRALIZZATA variants are reduced to the plain service of the
                             ' same scope, and the generator XML is saved.
-                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_CENTRALIZZATA
-                                gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
-                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS_CENTRALIZZATA
-                                gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                                gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                                gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         End Select
                         Select Case gen.categoria
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 CType(gen, clGeneratore_Biomassa).SalvaXML(gen.GUID_XML)
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_O_COMBUSTIBILE_FOSSILE
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                 CType(gen, clGeneratore_Gas_CombustibileFossile).SalvaXML(gen.GUID_XML)
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PRODUZIONE_ELETTRICA
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                 CType(gen, clGeneratore_EnergiaElettrica).SalvaXML(gen.GUID_XML)
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                                 CType(gen, clTeleriscaldamento).SalvaXML(gen.GUID_XML)
@@ -1096,20 +1096,20 @@ Public Class clDatabase
 
                     End If
                     If gen.Servizio <> collCentraleTermica(i).Servizio Then
-                        If collCentraleTermica(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                        If collCentraleTermica(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                             ' When a RISC_E_ACS plant has a generator with a partial service, only
                             ' a sole generator is raised to the plant's service. With several
                             ' generators, each keeps its own partial service.
                             If collCentraleTermica(i).generatori_XML.Count = 1 Then
                                 collCentraleTermica(i).generatori_XML(0).Servizio = collCentraleTermica(i).Servizio
                                 Select Case gen.categoria
-                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                         CType(gen, clGeneratore_Biomassa).SalvaXML(gen.GUID_XML)
-                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_O_COMBUSTIBILE_FOSSILE
+                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                         CType(gen, clGeneratore_Gas_CombustibileFossile).SalvaXML(gen.GUID_XML)
-                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PRODUZIONE_ELETTRICA
+                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                         CType(gen, clGeneratore_EnergiaElettrica).SalvaXML(gen.GUID_XML)
-                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA
+                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                         CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                                     Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                                         CType(gen, clTeleriscaldamento).SalvaXML(gen.GUID_XML)
@@ -1121,13 +1121,13 @@ Public Class clDatabase
                             gen.Servizio = collCentraleTermica(i).Servizio
                             metodostabile = True
                             Select Case gen.categoria
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                     CType(gen, clGeneratore_Biomassa).SalvaXML(gen.GUID_XML)
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_O_COMBUSTIBILE_FOSSILE
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                     CType(gen, clGeneratore_Gas_CombustibileFossile).SalvaXML(gen.GUID_XML)
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PRODUZIONE_ELETTRICA
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                     CType(gen, clGeneratore_EnergiaElettrica).SalvaXML(gen.GUID_XML)
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                                 Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                                     CType(gen, clTeleriscaldamento).SalvaXML(gen.GUID_XML)
@@ -1137,28 +1137,28 @@ Public Class clDatabase
                     End If
                     'puliamo il tipo di pompa di calore a monte (realizando un downgrade alla classe base pompa di calore
                     'se ho una PdC reversibile
-                    If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA Then
+                    If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                         'pompa da pulire
-                        If guident_puliziareversibili.Contains(gen.GUID_XML) AndAlso (CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_fancoil OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_canalizzata OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_multisplit) Then
+                        If guident_puliziareversibili.Contains(gen.GUID_XML) AndAlso (CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna) Then
                             ' Only heat pumps listed for reversible cleanup, with a fancoil,
                             ' ducted or multisplit air source, are moved to aria_autonoma.
-                            CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_autonoma
+                            CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna
                         End If
                         ' Every air heat pump gets TipoPompa PdC_aria_aria and is saved, whether
                         ' or not the source was changed above.
-                        CType(gen, clPompaDiCalore).TipoPompa = clPompaDiCalore.E_TipoPompa.PdC_aria_aria
+                        CType(gen, clPompaDiCalore).TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
                         CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                     End If
                     '
                     'puliamo il tipo di pompa di calore a monte (realizando un downgrade alla classe base pompa di calore
                     'se ho una PdC reversibile
-                    If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA Then
+                    If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                         'pompa da pulire
-                        If guident_puliziareversibili.Contains(gen.GUID_XML) AndAlso (CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_fancoil OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_canalizzata OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_multisplit) Then
-                            CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria_autonoma
+                        If guident_puliziareversibili.Contains(gen.GUID_XML) AndAlso (CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna OrElse CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna) Then
+                            CType(gen, clPompaDiCalore).FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna
                         End If
                         ' Every geothermal heat pump gets TipoPompa PdC_acqua_acqua and is saved.
-                        CType(gen, clPompaDiCalore).TipoPompa = clPompaDiCalore.E_TipoPompa.PdC_acqua_acqua
+                        CType(gen, clPompaDiCalore).TipoPompa = clPompaDiCalore.E_TipoPompa.ACQUA
                         CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                     End If
                     '
@@ -1172,11 +1172,11 @@ Public Class clDatabase
                         Select Case gen.categoria
                             ' Only biomass and gas generators get the project's
                             ' MetodoDiCalcolo_2013. Each of them sets metodostabile.
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 CType(gen, clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
                                 CType(gen, clGeneratore_Biomassa).SalvaXML(gen.GUID_XML)
                                 metodostabile = True
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_O_COMBUSTIBILE_FOSSILE
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                 CType(gen, clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
                                 CType(gen, clGeneratore_Gas_CombustibileFossile).SalvaXML(gen.GUID_XML)
                                 metodostabile = True
@@ -1200,7 +1200,7 @@ Public Class clDatabase
                             ' earlier generator disconnects this one. Otherwise the tank is
                             ' claimed here.
                             For l = 0 To edificio.Accumuli.Count - 1
-                                If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PRODUZIONE_ELETTRICA Then
+                                If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                     gen.boolHoAccumulo_2013 = False
                                     gen.GUID_ACCUMULO_2013 = ""
                                     gen.SalvaXML(gen.GUID_XML)
@@ -1222,15 +1222,15 @@ Public Class clDatabase
                                         gen.SalvaXML(gen.GUID_XML)
                                     Else
                                         collautilizzatiinaccumulo.Add(l)
-                                        edificio.Accumuli(l).Tipo = cl_Accumulo.E_TIPO.generatore
+                                        edificio.Accumuli(l).Tipo = cl_Accumulo.E_TIPO.Puffer
                                         'asergmento i valori dell'impianto al generazotre
-                                        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA Or gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA Then
+                                        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                             'Correzione in presenza dell'accumulo termico per i calcolo della relazione tecnica
-                                            CType(gen, clPompaDiCalore).TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.Accumulo_Termico
+                                            CType(gen, clPompaDiCalore).TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.Con_Accumulo
                                             CType(gen, clPompaDiCalore).SalvaXML(gen.GUID_XML)
                                         End If
                                         'Correzzione per il calcolo della relazione tecnica condensazione con accumulo
-                                        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA Then
+                                        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                                             CType(gen, clGeneratore_Biomassa).boolHoAccumuloPolivalente = True
                                             CType(gen, clGeneratore_Biomassa).SalvaXML(gen.GUID_XML)
                                         End If
@@ -1239,23 +1239,23 @@ Public Class clDatabase
                                         ' service and blanks the others. For example, an ACS
                                         ' generator leaves the tank with only GUID_SI_W set.
                                         Select Case gen.Servizio
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                                                 edificio.Accumuli(l).GUID_SI_H = collCentraleTermica(i).GUID_SI_H
                                                 edificio.Accumuli(l).GUID_SI_W = collCentraleTermica(i).GUID_SI_W
                                                 edificio.Accumuli(l).GUID_SI_C = ""
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                                 edificio.Accumuli(l).GUID_SI_H = collCentraleTermica(i).GUID_SI_H
                                                 edificio.Accumuli(l).GUID_SI_W = ""
                                                 edificio.Accumuli(l).GUID_SI_C = ""
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                                 edificio.Accumuli(l).GUID_SI_H = ""
                                                 edificio.Accumuli(l).GUID_SI_W = collCentraleTermica(i).GUID_SI_W
                                                 edificio.Accumuli(l).GUID_SI_C = ""
-                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
+                                            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
+                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                                                 edificio.Accumuli(l).GUID_SI_H = ""
                                                 edificio.Accumuli(l).GUID_SI_W = ""
                                                 edificio.Accumuli(l).GUID_SI_C = collCentraleTermica(i).GUID_SI_C
@@ -1286,7 +1286,7 @@ Public Class clDatabase
                                 'associo l'impianto al generatore di relazione
                                 '
                                 For Each genimpianto As clGeneratoreBase_XML In collCentraleTermica(i).generatori_XML
-                                    If genimpianto.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA Then
+                                    If genimpianto.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                                         Dim genimpiantoBIOMASSA As clGeneratore_Biomassa = CType(genimpianto, clGeneratore_Biomassa)
                                         If genimpiantoBIOMASSA.Polivalente Then
                                             sistemaimpH.Polivalente = True
@@ -1309,42 +1309,42 @@ Public Class clDatabase
         For i = 0 To edificio.Accumuli.Count - 1
             ' A STATODIFATTO generator tank that no generator and no solar system claimed during
             ' this run goes back to non_definito.
-            If edificio.Accumuli(i).Stato = "STATODIFATTO" AndAlso edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.generatore Then
+            If edificio.Accumuli(i).Stato = "STATODIFATTO" AndAlso edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Puffer Then
                 If Not collautilizzatiinaccumulo.Contains(i) Then
                     If Not associchiave.ContainsKey(edificio.Accumuli(i).GUID) Then
                         'in teoria potrebbe esistere un accumulo che punti ad un generatore assegnato a un SI che punta correttamente ad una e solo una centrale
                         'in tal caso dovrebbe essere trascurato 
-                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito
+                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.NonDefinito
                     End If
                 End If
             Else
                 ' This branch covers every tank that is not a STATODIFATTO generator tank,
                 ' including ACCUMULO tanks of other states.
-                If edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO Then
+                If edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Centrale Then
                     ' An unlinked ACCUMULO tank goes to the first plant with the same service
                     ' whose SI GUIDs match for every service that service includes.
                     If edificio.Accumuli(i).GUIDCentrale = "" Then
                         For J = 0 To collCentraleTermica.Count - 1
                             If collCentraleTermica(J).Servizio = edificio.Accumuli(i).Servizio Then
                                 Select Case collCentraleTermica(J).Servizio
-                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                                         If collCentraleTermica(J).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
                                             If collCentraleTermica(J).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
                                                 edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                                 Exit For
                                             End If
                                         End If
-                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                         If collCentraleTermica(J).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
                                             edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                             Exit For
                                         End If
-                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                         If collCentraleTermica(J).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
                                             edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                             Exit For
                                         End If
-                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
+                                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                                         If collCentraleTermica(J).GUID_SI_C = edificio.Accumuli(i).GUID_SI_C Then
                                             edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                             Exit For
@@ -1539,7 +1539,7 @@ Public Class clDatabase
                     For k = 0 To SIsenzaramo.Count - 1
                         zonaR.Ramificazioni_W.Add(New cl_Ramificazione_W(SIsenzaramo(k)))
                         With zonaR.Ramificazioni_W(zonaR.Ramificazioni_W.Count - 1)
-                            .Nome = cl_Ramificazione.CreaNome_Default(zonaR.Ramificazioni_W.Count, clDati.E_SINGOLO_SERVIZIO.ACS)
+                            .Nome = cl_Ramificazione.CreaNome_Default(zonaR.Ramificazioni_W.Count, clDati.E_SINGOLO_SERVIZIO.W)
                             .boolAttiva_2013 = False
                         End With
                     Next
@@ -1742,7 +1742,7 @@ Public Class clDatabase
                     For k = 0 To SIsenzaramo_H.Count - 1
                         zonaR.Ramificazioni_H.Add(New cl_Ramificazione_H(SIsenzaramo_H(k)))
                         With zonaR.Ramificazioni_H(zonaR.Ramificazioni_H.Count - 1)
-                            .Nome = cl_Ramificazione.CreaNome_Default(zonaR.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.RISC)
+                            .Nome = cl_Ramificazione.CreaNome_Default(zonaR.Ramificazioni_H.Count, clDati.E_SINGOLO_SERVIZIO.H)
                             .boolAttiva_2013 = False
                         End With
                     Next
@@ -1808,7 +1808,7 @@ Public Class clDatabase
                     For k = 0 To SIsenzaramo_C.Count - 1
                         zonaR.Ramificazioni_C.Add(New cl_Ramificazione_C(SIsenzaramo_C(k)))
                         With zonaR.Ramificazioni_C(zonaR.Ramificazioni_C.Count - 1)
-                            .Nome = cl_Ramificazione.CreaNome_Default(zonaR.Ramificazioni_C.Count, clDati.E_SINGOLO_SERVIZIO.RAFF)
+                            .Nome = cl_Ramificazione.CreaNome_Default(zonaR.Ramificazioni_C.Count, clDati.E_SINGOLO_SERVIZIO.C)
                             .boolAttiva_2013 = False
                         End With
                     Next
@@ -1860,14 +1860,14 @@ Public Class clDatabase
             ' Final pass: a non_definito RISC_E_ACS tank becomes ACCUMULO when a plant serving
             ' both H and W matches its two SI GUIDs, unless that plant already received a solar
             ' tank. In that case the next plant is tried.
-            If edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito And edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS Then
+            If edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.NonDefinito And edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                 For m = 0 To collCentraleTermica.Count - 1
                     If edificio.Accumuli(i).Serve_H And edificio.Accumuli(i).Serve_W Then
                         If collCentraleTermica(m).Serve_H And collCentraleTermica(m).Serve_W Then
                             If collCentraleTermica(m).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
                                 If collCentraleTermica(m).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
                                     If dicstaccumuli_idcentrale.ContainsKey(collCentraleTermica(m).GUID) Then Continue For
-                                    edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                    edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Centrale
                                     Exit For
                                 End If
                             End If
@@ -1884,11 +1884,11 @@ Public Class clDatabase
         '
         Scenari.ArmonizzaFileScenariEliminaOrfani(ClGlobal.folderTemp)
         '
-        If ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 = False Then ClGlobal.edificio.Remove_CentraliTermiche("SENZAIMPIANTO", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC)
+        If ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 = False Then ClGlobal.edificio.Remove_CentraliTermiche("SENZAIMPIANTO", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
         ' SENZAIMPIANTO plants of a service are removed when the project says the building has
         ' that service.
-        If ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 = False Then ClGlobal.edificio.Remove_CentraliTermiche("SENZAIMPIANTO", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS)
-        If ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then ClGlobal.edificio.Remove_CentraliTermiche("SENZAIMPIANTO", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF)
+        If ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 = False Then ClGlobal.edificio.Remove_CentraliTermiche("SENZAIMPIANTO", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
+        If ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then ClGlobal.edificio.Remove_CentraliTermiche("SENZAIMPIANTO", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
         'RELAZIONE----
         If Not ClGlobal.prog.SoloBonusFiscali Then
             ' Every GRUPPO_TERMICO substitution in the building's and each unit's scenarios is
@@ -1910,7 +1910,7 @@ Public Class clDatabase
                 If dagliscenari.Count > 0 Then
                     For i = 0 To dagliscenari.Count - 1
                         For k = 0 To dagliscenari(i).Sostituzioni.Count - 1
-                            If dagliscenari(i).Sostituzioni(k).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.GRUPPO_TERMICO Then
+                            If dagliscenari(i).Sostituzioni(k).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                                 Dim asso As String = dagliscenari(i).Sostituzioni(k).GUIDCentraleDaSostuire + "|" + dagliscenari(i).Sostituzioni(k).GUIDCentraleNuova
                                 If Not statidaeliminare.Contains(asso) Then
                                     statidaeliminare.Add(asso)
@@ -2031,7 +2031,7 @@ Public Class clDatabase
                 For j = 0 To k(i).Sostituzioni.Count - 1
                     ' Only SOLARE_FOTOVOLTAICO substitutions are read, and both the photovoltaic
                     ' and the thermal GUIDs are taken from them.
-                    If k(i).Sostituzioni(j).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SOLARE_FOTOVOLTAICO Then
+                    If k(i).Sostituzioni(j).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                         If k(i).Sostituzioni(j).GUIDSolareFoto <> "" Then
                             listaSOLFOmemory.Add(k(i).Sostituzioni(j).GUIDSolareFoto)
                         End If
@@ -2148,7 +2148,7 @@ Public Class clDatabase
             If edificio.SolariTermici(i).StatoImpianto = -1 Then
                 edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.ESISTENTE
                 If edificio.SolariTermici(i).Stato = "STATODIFATTO" Then
-                    If ClGlobal.prog.SoloCERTIFICAZIONE Then edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.AGGIUNTO
+                    If ClGlobal.prog.SoloCERTIFICAZIONE Then edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo
                 End If
             End If
         Next
@@ -2156,7 +2156,7 @@ Public Class clDatabase
             If edificio.SolariFotovoltaici(i).StatoImpianto = -1 Then
                 edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.ESISTENTE
                 If edificio.SolariFotovoltaici(i).Stato = "STATODIFATTO" Then
-                    If ClGlobal.prog.SoloCERTIFICAZIONE Then edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.AGGIUNTO
+                    If ClGlobal.prog.SoloCERTIFICAZIONE Then edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Nuovo
                 End If
             End If
         Next

@@ -209,8 +209,8 @@ Partial Public Class clDiagnosiPerStampa
             If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, ""))
             If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Biomassa_solida, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Biomassa_solida, ""))
             If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Carbone, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Carbone, ""))
-            If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.EnergiaElettrica, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.EnergiaElettrica, ""))
-            If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas, ""))
+            If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Energia_elettrica, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Energia_elettrica, ""))
+            If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas_naturale, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas_naturale, ""))
             If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gasolio, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gasolio, ""))
             If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GPL, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GPL, ""))
             If ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Olio_combustibile, "").Count > 0 Then bollette.Add(ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Olio_combustibile, ""))
@@ -268,12 +268,12 @@ Partial Public Class clDiagnosiPerStampa
             Dim baseTempl_Dati As New Dictionary(Of Integer, Double)
             Dim datiTot As New Dictionary(Of String, List(Of Double))
             Dim coloriTot As New Dictionary(Of String, String)
-            coloriTot.Add("H", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)))
-            coloriTot.Add("C", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)))
-            coloriTot.Add("W", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA)))
-            coloriTot.Add("V", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONI)))
-            coloriTot.Add("L", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)))
-            coloriTot.Add("T", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)))
+            coloriTot.Add("H", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H)))
+            coloriTot.Add("C", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C)))
+            coloriTot.Add("W", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W)))
+            coloriTot.Add("V", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V)))
+            coloriTot.Add("L", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L)))
+            coloriTot.Add("T", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.T)))
             coloriTot.Add("A", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ALTRO)))
             datiTot.Add("H", New List(Of Double))
             datiTot.Add("C", New List(Of Double))
@@ -386,41 +386,41 @@ Partial Public Class clDiagnosiPerStampa
             chTta.SvuotaGrafico()
 
 
-            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.H)
             VAL_TOT += ValoreS
             If ValoreS > 0 Then
                 DatiValore.Add(New KeyValuePair(Of String, Double)("Risc", ValoreS))
-                Categoria.Add("Risc", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)))
+                Categoria.Add("Risc", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H)))
             End If
-            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA)
+            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.W)
             VAL_TOT += ValoreS
             If ValoreS > 0 Then
                 DatiValore.Add(New KeyValuePair(Of String, Double)("ACS", ValoreS))
-                Categoria.Add("ACS", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA)))
+                Categoria.Add("ACS", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W)))
             End If
-            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.C)
             VAL_TOT += ValoreS
             If ValoreS > 0 Then
                 DatiValore.Add(New KeyValuePair(Of String, Double)("Raff", ValoreS))
-                Categoria.Add("Raff", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)))
+                Categoria.Add("Raff", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C)))
             End If
-            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONI)
+            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.V)
             VAL_TOT += ValoreS
             If ValoreS > 0 Then
                 DatiValore.Add(New KeyValuePair(Of String, Double)("Vent", ValoreS))
-                Categoria.Add("Vent", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONI)))
+                Categoria.Add("Vent", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V)))
             End If
-            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
+            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.L)
             VAL_TOT += ValoreS
             If ValoreS > 0 Then
                 DatiValore.Add(New KeyValuePair(Of String, Double)("Ill", ValoreS))
-                Categoria.Add("Ill", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)))
+                Categoria.Add("Ill", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L)))
             End If
-            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)
+            ValoreS = bolletta.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.T)
             VAL_TOT += ValoreS
             If ValoreS > 0 Then
                 DatiValore.Add(New KeyValuePair(Of String, Double)("Trasp", ValoreS))
-                Categoria.Add("Trasp", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)))
+                Categoria.Add("Trasp", String.Format("'{0}'", clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.T)))
             End If
             ValoreS = bolletta.ConsumoAltro
             VAL_TOT += ValoreS
@@ -1051,9 +1051,9 @@ Partial Public Class clDiagnosiPerStampa
                 'Biomassa solida
                 pUM_Biomassa_solida = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Biomassa_solida)
                 'Energia elettrica
-                pUM_EnergiaElettrica = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.EnergiaElettrica)
+                pUM_EnergiaElettrica = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Energia_elettrica)
                 'Gas naturale
-                pUM_Gas = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Gas)
+                pUM_Gas = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Gas_naturale)
                 'Gasolio
                 pUM_Gasolio = clCombustibile.UM_Consumo_PerCategoria(clCombustibile.E_CATEGORIA.Gasolio)
                 'GPL

@@ -191,7 +191,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim collFinestre As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
         ' The windows are loaded ordered by Ordinale. The serramenti table takes its name,
         ' orientation, size and Uw from these objects, matched by id to the structures list.
-        collFinestre.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Ordinale, "", False, False)
+        collFinestre.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.naturale, "", False, False)
         ds = New DataSet
         ds.Tables.Add("pareti")
         ds.Tables("pareti").Columns.Add("NomeStruttura", GetType(String))
@@ -217,7 +217,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
 
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.VERTICALE Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("pareti").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -299,7 +299,7 @@ Partial Public Class clDiagnosiPerStampa
         trovato = False
         'controlla se è inserita almeno una struttura opaca
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_LATERALE_SU_ZONA_NON_RISCALDA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO) Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("solai").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -308,7 +308,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
         'stessa cosa per le precalcolate
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.INFERIORE_ORIZZONTALE_VERSO_ZONA_NON_RISCALDATA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO) Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("solai").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -423,11 +423,11 @@ Partial Public Class clDiagnosiPerStampa
                                 For Each SIH In edificio.SistemiImpiantistici_H
                                     If SIH.GUID = CTb.GUID_SI_H Then
                                         Select Case SIH.Tipologia
-                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaPrim
+                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                 fluido1 = "Aria"
-                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ConvOradiante
+                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                 fluido1 = "Acqua"
-                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ElettricoDiretto_Irraggiamento
+                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                 fluido1 = "Diretto"
                                         End Select
                                         Exit For
@@ -502,11 +502,11 @@ Partial Public Class clDiagnosiPerStampa
                                         For Each SIh In edificio.SistemiImpiantistici_C
                                             If SIh.GUID = CTc.GUID_SI_C Then
                                                 Select Case SIh.Tipologia
-                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaPrim
+                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                         fluido1 = "Aria"
-                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ConvOradiante
+                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                         fluido1 = "Acqua"
-                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ElettricoDiretto_Irraggiamento
+                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                         fluido1 = "Diretto"
                                                 End Select
                                                 Exit For
@@ -673,13 +673,13 @@ Partial Public Class clDiagnosiPerStampa
             Dim collZone = New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFoldertemp, False)
             ' Zones are read from the database with the Simulazione filter, not taken from the
             ' envelope results used for the charts.
-            collZone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Simulazione, edificio, "", True, False, False)
+            collZone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, edificio, "", True, False, False)
             Dim totale As Integer = 0
             For Each ZR As clZonaRiscaldata_11300 In collZone
                 For Each LOC As clLocale_11300 In ZR.collLocali
                     For Each V In LOC.collVentilazione_Servizi
                         ' Only mechanical ventilation entries of the Trad type are listed.
-                        If V.boolVentilazioneMeccanica AndAlso V.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Trad Then
+                        If V.boolVentilazioneMeccanica AndAlso V.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata Then
                             ' When mch is set, the flows are multiplied by 3600 and labelled m³/h,
                             ' otherwise they are printed in m³/s. For example, 0.05 becomes 180
                             ' m³/h. Choose maps QualeServizio 0, 1 and 2 to H, C and V. Any other
@@ -900,7 +900,7 @@ Partial Public Class clDiagnosiPerStampa
                             Case "Parete"
                                 If coord >= 0 Then ripartizione("Pareti")(coord) += disp.OutINV.H_Risc(0)
                                 coeffH("Coefficiente H")(0) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.ParOrizz_SuTerreno
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(0) Is Nothing Then coeffH("Limite")(0) = 0
                                     ' The limit is area times limit U. For example, 20 m² × 0.30
@@ -922,7 +922,7 @@ Partial Public Class clDiagnosiPerStampa
                                 End If
                             Case "Pavimento"
                                 coeffH("Coefficiente H")(1) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PavimentoAppoggiatoTerreno
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(1) Is Nothing Then coeffH("Limite")(1) = 0
                                     coeffH("Limite")(1) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -938,7 +938,7 @@ Partial Public Class clDiagnosiPerStampa
                                 End If
                             Case "Soffitto"
                                 coeffH("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SoffittoVersoNONccsa
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(2) Is Nothing Then coeffH("Limite")(2) = 0
                                     coeffH("Limite")(2) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -956,7 +956,7 @@ Partial Public Class clDiagnosiPerStampa
                                 ' Roofs share position 2 with ceilings, so the chart shows them as
                                 ' one bar.
                                 coeffH("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.CoperturaVersoNONccsa
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(2) Is Nothing Then coeffH("Limite")(2) = 0
                                     coeffH("Limite")(2) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -973,7 +973,7 @@ Partial Public Class clDiagnosiPerStampa
                             Case "Porta"
                                 If coord >= 0 Then ripartizione("Porte e cassonetti")(coord) += disp.OutINV.H_Risc(0)
                                 coeffH("Coefficiente H")(3) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.VerticaleVtr
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(3) Is Nothing Then coeffH("Limite")(3) = 0
                                     coeffH("Limite")(3) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -1015,7 +1015,7 @@ Partial Public Class clDiagnosiPerStampa
 
                             Case "Stru. vs terreno"
                                 coeffH("Coefficiente H")(6) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PavimentoAppoggiatoTerreno
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(6) Is Nothing Then coeffH("Limite")(6) = 0
                                     coeffH("Limite")(6) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)

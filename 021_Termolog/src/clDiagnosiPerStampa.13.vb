@@ -40,16 +40,16 @@ Partial Public Class clDiagnosiPerStampa
         Else
             If pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI_DINAMICA Then
                 ' Each category is fetched twice, once for the count test and once for the add.
-                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.LEGNA_SOLIDA, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.LEGNA_SOLIDA, ""))
-                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_GASSOSA_O_LIQUIDA, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_GASSOSA_O_LIQUIDA, ""))
+                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, ""))
+                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE, ""))
-                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA, ""))
+                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, ""))
-                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_URBANI_FRAZIONE_SECCA, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_URBANI_FRAZIONE_SECCA, ""))
+                If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, ""))
                 If ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, "").Count > 0 Then lstBollette.Add(ClGlobal.edificio.GetBolletta(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, ""))
             End If
         End If
@@ -206,13 +206,13 @@ Partial Public Class clDiagnosiPerStampa
             Dim coloreServizio As New Dictionary(Of String, String)
             ' The colour values are wrapped in single quotes because the chart takes them as
             ' quoted literals. The "A" series uses the colour for the unspecified service.
-            coloreServizio.Add("H", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO) & "'")
-            coloreServizio.Add("C", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO) & "'")
-            coloreServizio.Add("W", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA) & "'")
-            coloreServizio.Add("V", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE_MECCANICA) & "'")
-            coloreServizio.Add("L", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE) & "'")
-            coloreServizio.Add("T", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.TRASPORTO) & "'")
-            coloreServizio.Add("A", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.NON_SPECIFICATO_Solo_x_diagnosi) & "'")
+            coloreServizio.Add("H", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H) & "'")
+            coloreServizio.Add("C", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C) & "'")
+            coloreServizio.Add("W", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W) & "'")
+            coloreServizio.Add("V", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V) & "'")
+            coloreServizio.Add("L", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L) & "'")
+            coloreServizio.Add("T", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.T) & "'")
+            coloreServizio.Add("A", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ALTRO) & "'")
 
             dati.Add("H", New List(Of Double))
             dati.Add("C", New List(Of Double))
@@ -338,48 +338,48 @@ Partial Public Class clDiagnosiPerStampa
             cwchartDiagnosi.SvuotaGrafico()
 
             ' insert servizi
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.H)
             prezzoStimato += prezzo
             ' Services at zero get no slice. They still add to prezzoStimato, but adding zero
             ' leaves it unchanged.
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("H", prezzo))
-                serieColore.Add("H", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO) & "'")
+                serieColore.Add("H", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA)
+            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.W)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("W", prezzo))
-                serieColore.Add("W", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA) & "'")
+                serieColore.Add("W", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.C)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("C", prezzo))
-                serieColore.Add("C", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO) & "'")
+                serieColore.Add("C", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE_MECCANICA)
+            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.V)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("V", prezzo))
-                serieColore.Add("V", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE_MECCANICA) & "'")
+                serieColore.Add("V", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
+            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.L)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("L", prezzo))
-                serieColore.Add("L", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE) & "'")
+                serieColore.Add("L", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)
+            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.T)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("T", prezzo))
-                serieColore.Add("T", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.TRASPORTO) & "'")
+                serieColore.Add("T", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.T) & "'")
             End If
 
             ' The "Altro" slice has a fixed grey, since it has no service colour.

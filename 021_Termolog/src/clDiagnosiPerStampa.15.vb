@@ -48,64 +48,64 @@ Partial Public Class clDiagnosiPerStampa
             If pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI Then
 
                 Select Case categoria
-                    Case clCombustibile.E_CATEGORIA.ND_GAS
+                    Case clCombustibile.E_CATEGORIA.Gas_naturale
                         label = My.Resources.Gas_naturale
                         bolletta = Me.pDiagnosi.BolletteGAS
-                    Case clCombustibile.E_CATEGORIA.ND_GASOLIO
+                    Case clCombustibile.E_CATEGORIA.Gasolio
                         label = My.Resources.Gasolio
                         bolletta = Me.pDiagnosi.BolletteGASOLIO
-                    Case clCombustibile.E_CATEGORIA.ND_GPL
+                    Case clCombustibile.E_CATEGORIA.GPL
                         label = My.Resources.GPL
                         bolletta = Me.pDiagnosi.BolletteGPL
-                    Case clCombustibile.E_CATEGORIA.ND_OLIO
+                    Case clCombustibile.E_CATEGORIA.Olio_combustibile
                         label = My.Resources.Olio_Combustibile0
                         bolletta = Me.pDiagnosi.BolletteOLIO
-                    Case clCombustibile.E_CATEGORIA.ND_BIOMASSA_solida
+                    Case clCombustibile.E_CATEGORIA.Biomassa_solida
                         label = My.Resources.Biomassa_solida
                         bolletta = Me.pDiagnosi.BolletteBIOMASSA_solida
-                    Case clCombustibile.E_CATEGORIA.ND_ELETTRICITA
+                    Case clCombustibile.E_CATEGORIA.Energia_elettrica
                         label = My.Resources.Energia_elettrica_da_rete
                         bolletta = Me.pDiagnosi.BolletteELETTRICITA
-                    Case clCombustibile.E_CATEGORIA.ND_TELERISCALDAMENTO
+                    Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                         label = My.Resources.Teleriscaldamento
                         bolletta = Me.pDiagnosi.BolletteTELERISCALDAMENTO
-                    Case clCombustibile.E_CATEGORIA.ND_CARBONE
+                    Case clCombustibile.E_CATEGORIA.Carbone
                         label = My.Resources.Carbone
                         bolletta = Me.pDiagnosi.BolletteCARBONE
-                    Case clCombustibile.E_CATEGORIA.ND_BIOMASSA_liquida_o_gassosa
+                    Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                         label = My.Resources.Biomassa_liquida_o_gassosa
                         bolletta = Me.pDiagnosi.BolletteBIOMASSA_liquida_o_gassosa
-                    Case clCombustibile.E_CATEGORIA.ND_RIFIUTI_SOLIDI_URBANI
+                    Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                         label = My.Resources.Rifiuti_solidi_urbani
                         bolletta = Me.pDiagnosi.BolletteRIFIUTI_SOLIDI_URBANI
-                    Case clCombustibile.E_CATEGORIA.ND_TELERAFFRESCAMENTO
+                    Case clCombustibile.E_CATEGORIA.Teleraffrescamento
                         label = My.Resources.Teleraffrescamento
                         bolletta = Me.pDiagnosi.BolletteTELERAFFRESCAMENTO
                 End Select
 
             ElseIf pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI_DINAMICA Then
                 Select Case categoria
-                    Case clCombustibile.E_CATEGORIA.ND_GAS
+                    Case clCombustibile.E_CATEGORIA.Gas_naturale
                         label = My.Resources.Gas_naturale
-                    Case clCombustibile.E_CATEGORIA.ND_GASOLIO
+                    Case clCombustibile.E_CATEGORIA.Gasolio
                         label = My.Resources.Gasolio
-                    Case clCombustibile.E_CATEGORIA.ND_GPL
+                    Case clCombustibile.E_CATEGORIA.GPL
                         label = My.Resources.GPL
-                    Case clCombustibile.E_CATEGORIA.ND_OLIO
+                    Case clCombustibile.E_CATEGORIA.Olio_combustibile
                         label = My.Resources.Olio_Combustibile0
-                    Case clCombustibile.E_CATEGORIA.ND_BIOMASSA_solida
+                    Case clCombustibile.E_CATEGORIA.Biomassa_solida
                         label = My.Resources.Biomassa_solida
-                    Case clCombustibile.E_CATEGORIA.ND_ELETTRICITA
+                    Case clCombustibile.E_CATEGORIA.Energia_elettrica
                         label = My.Resources.Energia_elettrica_da_rete
-                    Case clCombustibile.E_CATEGORIA.ND_TELERISCALDAMENTO
+                    Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                         label = My.Resources.Teleriscaldamento
-                    Case clCombustibile.E_CATEGORIA.ND_CARBONE
+                    Case clCombustibile.E_CATEGORIA.Carbone
                         label = My.Resources.Carbone
-                    Case clCombustibile.E_CATEGORIA.ND_BIOMASSA_liquida_o_gassosa
+                    Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                         label = My.Resources.Biomassa_liquida_o_gassosa
-                    Case clCombustibile.E_CATEGORIA.ND_RIFIUTI_SOLIDI_URBANI
+                    Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                         label = My.Resources.Rifiuti_solidi_urbani
-                    Case clCombustibile.E_CATEGORIA.ND_TELERAFFRESCAMENTO
+                    Case clCombustibile.E_CATEGORIA.Teleraffrescamento
                         label = My.Resources.Teleraffrescamento
                 End Select
 
@@ -141,7 +141,7 @@ Partial Public Class clDiagnosiPerStampa
             clCombustibile.informazioniCategoria(categoria, pcinf, sigla, costo_unitario_medio, um, raggr_5_sistemaElettrico_terraEnergia, True, 0)
             ' For electricity the divisor is forced to 1, so figures stay in the unit used for
             ' the delivered energy.
-            If categoria = clCombustibile.E_CATEGORIA.ND_ELETTRICITA Then pcinf = 1
+            If categoria = clCombustibile.E_CATEGORIA.Energia_elettrica Then pcinf = 1
             ' A zero or negative divisor would make every division below meaningless, so such
             ' a carrier gets no page.
             If pcinf <= 0 Then Continue For
@@ -202,8 +202,8 @@ Partial Public Class clDiagnosiPerStampa
             '		Diversamente i confronti numerici non possono essere eseguiti
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) Or (pDiagnosi Is Nothing AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
                 '*** dati 	calcolo e bolletta
-                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.RISC) / pcinf
-                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.RISC)
+                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.H) / pcinf
+                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.H)
 
                 ' Every service branch adds one entry to each of the three dictionaries,
                 ' whether it adds a table row or not. The chart below pairs calculated and
@@ -220,16 +220,16 @@ Partial Public Class clDiagnosiPerStampa
                     ' (H, W, C, V, L, T) title the chart columns.
                     xCalibra.Tables("calibra").Rows.Add(New Object() {String.Concat(My.Resources.Consumo0, " H"), um, (pdc_mc_kwh).ToString("N2"), pdc_kwh_anno.ToString("N2"), IIf(Double.IsInfinity(scostamento), "-", String.Concat((scostamento).ToString("N2"), " % "))})
 
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RISC, scostamento))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RISC, pdc_mc_kwh))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RISC, pdc_kwh_anno))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.H, scostamento))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.H, pdc_mc_kwh))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.H, pdc_kwh_anno))
                 Else
                     ' When both calculated and billed values are zero, no table row is
                     ' written. NegativeInfinity is stored instead, keeping the service key in
                     ' all three lists. The chart loops add this value as it is.
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RISC, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RISC, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RISC, Double.NegativeInfinity))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.H, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.H, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.H, Double.NegativeInfinity))
 
                 End If
 
@@ -237,111 +237,111 @@ Partial Public Class clDiagnosiPerStampa
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013) Or (pDiagnosi Is Nothing AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013) Then
                 '*** dati 	calcolo e bolletta
-                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.ACS) / pcinf
-                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.ACS)
+                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.W) / pcinf
+                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.W)
 
                 If pdc_mc_kwh > 0 OrElse pdc_kwh_anno > 0 Then
 
                     scostamento = ((pdc_mc_kwh - pdc_kwh_anno) / pdc_kwh_anno) * 100
                     xCalibra.Tables("calibra").Rows.Add(New Object() {String.Concat(My.Resources.Consumo0, " W"), um, (pdc_mc_kwh).ToString("N2"), pdc_kwh_anno.ToString("N2"), IIf(Double.IsInfinity(scostamento), "-", String.Concat((scostamento).ToString("N2"), " % "))})
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ACS, scostamento))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.W, scostamento))
 
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ACS, pdc_mc_kwh))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ACS, pdc_kwh_anno))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.W, pdc_mc_kwh))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.W, pdc_kwh_anno))
 
                 Else
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ACS, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ACS, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ACS, Double.NegativeInfinity))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.W, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.W, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.W, Double.NegativeInfinity))
 
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) Or (pDiagnosi Is Nothing AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013) Then
                 '*** dati 	calcolo e bolletta
-                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.RAFF) / pcinf
-                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.RAFF)
+                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.C) / pcinf
+                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.C)
 
                 If pdc_mc_kwh > 0 OrElse pdc_kwh_anno > 0 Then
 
                     scostamento = ((pdc_mc_kwh - pdc_kwh_anno) / pdc_kwh_anno) * 100
                     xCalibra.Tables("calibra").Rows.Add(New Object() {String.Concat(My.Resources.Consumo0, " C"), um, (pdc_mc_kwh).ToString("N2"), pdc_kwh_anno.ToString("N2"), IIf(Double.IsInfinity(scostamento), "-", String.Concat((scostamento).ToString("N2"), " % "))})
 
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RAFF, scostamento))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.C, scostamento))
 
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RAFF, pdc_mc_kwh))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RAFF, pdc_kwh_anno))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.C, pdc_mc_kwh))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.C, pdc_kwh_anno))
 
                 Else
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RAFF, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RAFF, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.RAFF, Double.NegativeInfinity))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.C, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.C, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.C, Double.NegativeInfinity))
 
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013) Or (pDiagnosi Is Nothing AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013) Then
                 '*** dati 	calcolo e bolletta
-                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.VENT) / pcinf
-                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.VENT)
+                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.V) / pcinf
+                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.V)
 
                 If pdc_mc_kwh > 0 OrElse pdc_kwh_anno > 0 Then
 
                     scostamento = ((pdc_mc_kwh - pdc_kwh_anno) / pdc_kwh_anno) * 100
                     xCalibra.Tables("calibra").Rows.Add(New Object() {String.Concat(My.Resources.Consumo0, " V"), um, (pdc_mc_kwh).ToString("N2"), pdc_kwh_anno.ToString("N2"), IIf(Double.IsInfinity(scostamento), "-", String.Concat((scostamento).ToString("N2"), " % "))})
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.VENT, scostamento))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.V, scostamento))
 
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.VENT, pdc_mc_kwh))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.VENT, pdc_kwh_anno))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.V, pdc_mc_kwh))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.V, pdc_kwh_anno))
 
                 Else
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.VENT, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.VENT, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.VENT, Double.NegativeInfinity))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.V, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.V, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.V, Double.NegativeInfinity))
 
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013) Or (pDiagnosi Is Nothing AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013) Then
                 '*** dati 	calcolo e bolletta
-                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.ILL) / pcinf
-                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.ILL)
+                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.L) / pcinf
+                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.L)
 
                 If pdc_mc_kwh > 0 OrElse pdc_kwh_anno > 0 Then
 
                     scostamento = ((pdc_mc_kwh - pdc_kwh_anno) / pdc_kwh_anno) * 100
                     xCalibra.Tables("calibra").Rows.Add(New Object() {String.Concat(My.Resources.Consumo0, " L"), um, (pdc_mc_kwh).ToString("N2"), pdc_kwh_anno.ToString("N2"), IIf(Double.IsInfinity(scostamento), "-", String.Concat((scostamento).ToString("N2"), " % "))})
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ILL, scostamento))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.L, scostamento))
 
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ILL, pdc_mc_kwh))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ILL, pdc_kwh_anno))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.L, pdc_mc_kwh))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.L, pdc_kwh_anno))
 
                 Else
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ILL, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ILL, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.ILL, Double.NegativeInfinity))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.L, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.L, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.L, Double.NegativeInfinity))
 
                 End If
             End If
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013) Or (pDiagnosi Is Nothing AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013) Then
                 '*** dati 	calcolo e bolletta
-                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.TRA) / pcinf
-                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.TRA)
+                pdc_mc_kwh = GetQdel_Combustibile(categoria, clDati.E_SINGOLO_SERVIZIO.T) / pcinf
+                pdc_kwh_anno = bolletta.ConsumoMedioAnnuoServizio(clDati.E_SINGOLO_SERVIZIO.T)
 
                 If pdc_mc_kwh > 0 OrElse pdc_kwh_anno > 0 Then
 
                     scostamento = ((pdc_mc_kwh - pdc_kwh_anno) / pdc_kwh_anno) * 100
                     xCalibra.Tables("calibra").Rows.Add(New Object() {String.Concat(My.Resources.Consumo0, " T"), um, (pdc_mc_kwh).ToString("N2"), pdc_kwh_anno.ToString("N2"), IIf(Double.IsInfinity(scostamento), "-", String.Concat((scostamento).ToString("N2"), " % "))})
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.TRA, scostamento))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.T, scostamento))
 
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.TRA, pdc_mc_kwh))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.TRA, pdc_kwh_anno))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.T, pdc_mc_kwh))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.T, pdc_kwh_anno))
 
                 Else
-                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.TRA, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.TRA, Double.NegativeInfinity))
-                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.TRA, Double.NegativeInfinity))
+                    dictionary_calcolo(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.T, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.T, Double.NegativeInfinity))
+                    dictionary_calcolo_mc_kwh_modello(categoria).Add(New KeyValuePair(Of Integer, Double)(clDati.E_SINGOLO_SERVIZIO.T, Double.NegativeInfinity))
 
                 End If
             End If
@@ -417,29 +417,29 @@ Partial Public Class clDiagnosiPerStampa
             If done_diagnosi.Contains(categoria) Then Continue For
 
             Select Case categoria
-                Case clCombustibile.E_CATEGORIA.ND_GAS
+                Case clCombustibile.E_CATEGORIA.Gas_naturale
                     nomeCategoria = My.Resources.Gas_naturale
-                Case clCombustibile.E_CATEGORIA.ND_GASOLIO
+                Case clCombustibile.E_CATEGORIA.Gasolio
                     nomeCategoria = My.Resources.Gasolio
-                Case clCombustibile.E_CATEGORIA.ND_GPL
+                Case clCombustibile.E_CATEGORIA.GPL
                     nomeCategoria = My.Resources.GPL
-                Case clCombustibile.E_CATEGORIA.ND_OLIO
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile
                     nomeCategoria = My.Resources.Olio_Combustibile0
-                Case clCombustibile.E_CATEGORIA.ND_BIOMASSA_solida
+                Case clCombustibile.E_CATEGORIA.Biomassa_solida
                     nomeCategoria = My.Resources.Biomassa_solida
-                Case clCombustibile.E_CATEGORIA.ND_ELETTRICITA
+                Case clCombustibile.E_CATEGORIA.Energia_elettrica
                     ' The chart title uses a different resource for electricity than the table
                     ' label and file name do.
                     nomeCategoria = My.Resources.Energia_elettrica0
-                Case clCombustibile.E_CATEGORIA.ND_TELERISCALDAMENTO
+                Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                     nomeCategoria = My.Resources.Teleriscaldamento
-                Case clCombustibile.E_CATEGORIA.ND_CARBONE
+                Case clCombustibile.E_CATEGORIA.Carbone
                     nomeCategoria = My.Resources.Carbone
-                Case clCombustibile.E_CATEGORIA.ND_BIOMASSA_liquida_o_gassosa
+                Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     nomeCategoria = My.Resources.Biomassa_liquida_o_gassosa
-                Case clCombustibile.E_CATEGORIA.ND_RIFIUTI_SOLIDI_URBANI
+                Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                     nomeCategoria = My.Resources.Rifiuti_solidi_urbani
-                Case clCombustibile.E_CATEGORIA.ND_TELERAFFRESCAMENTO
+                Case clCombustibile.E_CATEGORIA.Teleraffrescamento
                     nomeCategoria = My.Resources.Teleraffrescamento
             End Select
 
@@ -447,22 +447,22 @@ Partial Public Class clDiagnosiPerStampa
             For Each x As KeyValuePair(Of Integer, Double) In gCalcolato
 
                 Select Case x.Key
-                    Case clDati.E_SINGOLO_SERVIZIO.RISC
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         valori("Calcolato").Add(x.Value)
                         titoli.Add("H")
-                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         valori("Calcolato").Add(x.Value)
                         titoli.Add("W")
-                    Case clDati.E_SINGOLO_SERVIZIO.RAFF
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         valori("Calcolato").Add(x.Value)
                         titoli.Add("C")
-                    Case clDati.E_SINGOLO_SERVIZIO.ILL
+                    Case clDati.E_SINGOLO_SERVIZIO.L
                         valori("Calcolato").Add(x.Value)
                         titoli.Add("L")
-                    Case clDati.E_SINGOLO_SERVIZIO.VENT
+                    Case clDati.E_SINGOLO_SERVIZIO.V
                         valori("Calcolato").Add(x.Value)
                         titoli.Add("V")
-                    Case clDati.E_SINGOLO_SERVIZIO.TRA
+                    Case clDati.E_SINGOLO_SERVIZIO.T
                         valori("Calcolato").Add(x.Value)
                         titoli.Add("T")
                     Case Else
@@ -475,17 +475,17 @@ Partial Public Class clDiagnosiPerStampa
             If gBollette IsNot Nothing Then
                 For Each x As KeyValuePair(Of Integer, Double) In gBollette
                     Select Case x.Key
-                        Case clDati.E_SINGOLO_SERVIZIO.RISC
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             valori("Bollette").Add(x.Value)
-                        Case clDati.E_SINGOLO_SERVIZIO.ACS
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             valori("Bollette").Add(x.Value)
-                        Case clDati.E_SINGOLO_SERVIZIO.RAFF
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             valori("Bollette").Add(x.Value)
-                        Case clDati.E_SINGOLO_SERVIZIO.ILL
+                        Case clDati.E_SINGOLO_SERVIZIO.L
                             valori("Bollette").Add(x.Value)
-                        Case clDati.E_SINGOLO_SERVIZIO.VENT
+                        Case clDati.E_SINGOLO_SERVIZIO.V
                             valori("Bollette").Add(x.Value)
-                        Case clDati.E_SINGOLO_SERVIZIO.TRA
+                        Case clDati.E_SINGOLO_SERVIZIO.T
                             valori("Bollette").Add(x.Value)
                         Case Else
                             valori("Bollette").Add(x.Value)

@@ -121,7 +121,7 @@ Partial Public Class clDiagnosiPerStampa
                     Dim rig As New Archivi.Elementi.PonteTermicoPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Programma.Nome_dbRelazioneCorrente(cartella), prog, cartella)
                     ' Bridges computed by region go through StampaAbacoRegione instead of the
                     ' standard Stampa.
-                    If rig.MetodoCalcolo = Archivi.Elementi.PonteTermico.TIPO_CALCOLO.REGIONE Then
+                    If rig.MetodoCalcolo = Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC Then
                         rig.StampaAbacoRegione()
                     Else
                         rig.Stampa()
@@ -210,7 +210,7 @@ Partial Public Class clDiagnosiPerStampa
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
                     ' Only glass-type opaque structures go in this annex; the opaque-structures
                     ' annex skips them.
-                    If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.vetro Then Continue For
+                    If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then Continue For
                     If Not prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then Continue For
                     If prog.L10_stampa_VetriInt Then
                         Dim fin As New Archivi.Elementi.Opaca
@@ -259,7 +259,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim i As Integer
         For i = 1 To prog.IstanzaProprieta.gb_numStrutture
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.verso_terreno
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     If Not prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then Continue For
                     If prog.L10_stampa_PavimentiSuTerrenoInt Then
                         Dim fin As New Archivi.Elementi.Opaca
@@ -308,7 +308,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim i As Integer
         For i = 1 To prog.IstanzaProprieta.gb_numStrutture
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.struttura
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     If Not (prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse listaIDPrecalcolateMigliorate.Contains(prog.IstanzaProprieta.gb_Strutture(i).id)) Then Continue For
                     If prog.L10_stampa_StruttureOpacheInt Then
                         Dim fin As New Archivi.Elementi.Precalcolata
@@ -348,8 +348,8 @@ Partial Public Class clDiagnosiPerStampa
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
                 ' Green roofs are printed together with opaque structures here. Glass types are
                 ' left to allegatoVetri.
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.copertura_verde
-                    If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.vetro Then Continue For
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
+                    If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then Continue For
                     If Not (prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse listaIDOpacheMigliorate.Contains(prog.IstanzaProprieta.gb_Strutture(i).id)) Then Continue For
                     If prog.L10_stampa_StruttureOpacheInt Then
                         Dim fin As New Archivi.Elementi.Opaca

@@ -649,21 +649,21 @@ Partial Public Class clDiagnosiPerStampa
 
         If pDiagnosi IsNot Nothing Then
 
-            If Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
-            If Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.ACS)
-            If Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.RAFF)
-            If Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.ILLUM)
-            If Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.VENT)
-            If Not pDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.TRAS)
+            If Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.H)
+            If Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.W)
+            If Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.C)
+            If Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.L)
+            If Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.V)
+            If Not pDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.T)
 
         Else
 
-            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
-            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.ACS)
-            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.RAFF)
-            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.ILLUM)
-            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.VENT)
-            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.TRAS)
+            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.H)
+            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.W)
+            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.C)
+            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.L)
+            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.V)
+            If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 Then GetQdel_Combustibile += GetQdel_Combustibile(cosa, clDati.E_SINGOLO_SERVIZIO.T)
 
         End If
 

@@ -27,22 +27,22 @@ Partial Public Class clDiagnosiPerStampa
 
                 For mese As Int16 = 0 To 11
                     Select Case singoloServizio
-                        Case E_SINGOLO_SERVIZIO.Riscaldamento
+                        Case E_SINGOLO_SERVIZIO.H
                             U += ui.outCG_H_2013.Qel_ScopertoDaCG(mese)
 
-                        Case E_SINGOLO_SERVIZIO.ACS
+                        Case E_SINGOLO_SERVIZIO.W
                             U += ui.outCG_W_2013.Qel_ScopertoDaCG(mese)
 
-                        Case E_SINGOLO_SERVIZIO.Raffrescamento
+                        Case E_SINGOLO_SERVIZIO.C
                             U += ui.outCG_C_2013.Qel_ScopertoDaCG(mese)
 
-                        Case E_SINGOLO_SERVIZIO.Illuminazione
+                        Case E_SINGOLO_SERVIZIO.L
                             U += ui.outCG_L_2013.Qel_ScopertoDaCG(mese)
 
-                        Case E_SINGOLO_SERVIZIO.Ventilazione
+                        Case E_SINGOLO_SERVIZIO.V
                             U += ui.outCG_V_2013.Qel_ScopertoDaCG(mese)
 
-                        Case E_SINGOLO_SERVIZIO.Trasporto
+                        Case E_SINGOLO_SERVIZIO.T
                             U += ui.outCG_T_2013.Qel_ScopertoDaCG(mese)
                     End Select
                 Next
@@ -53,22 +53,22 @@ Partial Public Class clDiagnosiPerStampa
             ' they follow the heating plant's layout.
             Dim centr As Boolean = False
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.Riscaldamento
+                Case E_SINGOLO_SERVIZIO.H
                     centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
 
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     centr = ClGlobal.edificio.CENTRALIZZATO_ACS
 
-                Case E_SINGOLO_SERVIZIO.Raffrescamento
+                Case E_SINGOLO_SERVIZIO.C
                     centr = ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
 
-                Case E_SINGOLO_SERVIZIO.Illuminazione
+                Case E_SINGOLO_SERVIZIO.L
                     centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
 
-                Case E_SINGOLO_SERVIZIO.Ventilazione
+                Case E_SINGOLO_SERVIZIO.V
                     centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
 
-                Case E_SINGOLO_SERVIZIO.Trasporto
+                Case E_SINGOLO_SERVIZIO.T
                     centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             End Select
 
@@ -76,17 +76,17 @@ Partial Public Class clDiagnosiPerStampa
             ' service adds up every unit's value for this fuel.
             If centr Then
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case E_SINGOLO_SERVIZIO.Illuminazione
+                    Case E_SINGOLO_SERVIZIO.L
                         U = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case E_SINGOLO_SERVIZIO.Ventilazione
+                    Case E_SINGOLO_SERVIZIO.V
                         U = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-                    Case E_SINGOLO_SERVIZIO.Trasporto
+                    Case E_SINGOLO_SERVIZIO.T
                         U = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
                 End Select
             Else
@@ -94,22 +94,22 @@ Partial Public Class clDiagnosiPerStampa
                 For Each ui As Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
 
                     Select Case singoloServizio
-                        Case E_SINGOLO_SERVIZIO.Riscaldamento
+                        Case E_SINGOLO_SERVIZIO.H
                             U += ui.out_UnitaCalcoloH_2013.Qdel_i_PerVettore(cosa)
 
-                        Case E_SINGOLO_SERVIZIO.ACS
+                        Case E_SINGOLO_SERVIZIO.W
                             U += ui.out_UnitaCalcoloW_2013.Qdel_i_PerVettore(cosa)
 
-                        Case E_SINGOLO_SERVIZIO.Raffrescamento
+                        Case E_SINGOLO_SERVIZIO.C
                             U += ui.out_UnitaCalcoloC_2013.Qdel_i_PerVettore(cosa)
 
-                        Case E_SINGOLO_SERVIZIO.Illuminazione
+                        Case E_SINGOLO_SERVIZIO.L
                             U += ui.out_UnitaCalcoloL_2013.Qdel_i_PerVettore(cosa)
 
-                        Case E_SINGOLO_SERVIZIO.Ventilazione
+                        Case E_SINGOLO_SERVIZIO.V
                             U += ui.out_UnitaCalcoloV_2013.Qdel_i_PerVettore(cosa)
 
-                        Case E_SINGOLO_SERVIZIO.Trasporto
+                        Case E_SINGOLO_SERVIZIO.T
                             U += ui.out_UnitaCalcoloT_2013.Qdel_i_PerVettore(cosa)
                     End Select
                 Next
@@ -139,118 +139,118 @@ Partial Public Class clDiagnosiPerStampa
         Select Case cosa
             Case Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_GAS_NATURALE_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_GAS_NATURALE_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_GAS_NATURALE_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.GASOLIO
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_GASOLIO_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_GASOLIO_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_GASOLIO_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.GPL
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_GPL_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_GPL_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_GPL_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_C
-                    Case E_SINGOLO_SERVIZIO.Illuminazione
+                    Case E_SINGOLO_SERVIZIO.L
                         U = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_L
-                    Case E_SINGOLO_SERVIZIO.Ventilazione
+                    Case E_SINGOLO_SERVIZIO.V
                         U = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_V
-                    Case E_SINGOLO_SERVIZIO.Trasporto
+                    Case E_SINGOLO_SERVIZIO.T
                         U = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_T
                 End Select
 
 
             Case Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_TELERISCALDAMENTO_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_TELERISCALDAMENTO_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_TELERISCALDAMENTO_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.CARBONE
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_CARBONE_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_CARBONE_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_CARBONE_C
                 End Select
 
-            Case Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+            Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_C
                 End Select
 
             Case Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.Riscaldamento
+                    Case E_SINGOLO_SERVIZIO.H
                         U = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_H
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         U = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_W
-                    Case E_SINGOLO_SERVIZIO.Raffrescamento
+                    Case E_SINGOLO_SERVIZIO.C
                         U = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_C
                 End Select
 

@@ -104,66 +104,66 @@ Partial Public Class clDiagnosiPerStampa
       ' Only the branch matching the scenario type sets flags. Substitution kinds not listed under
       ' that branch add no section.
       Select Case scenario.TipoDiIntervento
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.CAPPOTTO
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
             ' Any substitution at all marks the opaque section, whatever its Tipo.
             If scenario.Sostituzioni.Count > 0 Then flgIntervento_Opaco = True
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.INFISSI
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
             For Each s As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                Select Case s.Tipo
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INFISSO
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                      flgIntervento_Trasparente = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHERMATURE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                      flgIntervento_Schermatura = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PELLICOLE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                      flgIntervento_Pellicole = True
                End Select
             Next
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.IMPIANTI 'AGGIUNGO UNO IN PIU' SUGLI IMPIANTI ELETTRICI
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 'AGGIUNGO UNO IN PIU' SUGLI IMPIANTI ELETTRICI
             For Each s As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                Select Case s.Tipo
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE_RISCALDAMENTO
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                      flgIntervento_GeneratoreCentralizzato_Risc = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RIDUZIONE_POMPE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                      flgIntervento_Valvole = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPE_A_PORTATA_VARIABILE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                      flgIntervento_PompeC = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTE_UTA
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                      flgIntervento_UTA_Risc = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.MANUTENZIONE_E_CONTABILIZZAZIONE_RISCALD
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                      flgIntervento_ManutContabilizzazione = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ISOLA_FRIGORIFERA
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UNITA_VENT_SUPP_ELETTRICO
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                End Select
             Next
 
          ' In this scenario type the generator, pump and UTA substitutions set the cooling flags,
          ' so the _raff sections print instead of the _risc ones.
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.IMPIANTI_2
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
             For Each s As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                Select Case s.Tipo
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE_RISCALDAMENTO
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                      flgIntervento_GeneratoreCentralizzato_Raff = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPE_A_PORTATA_VARIABILE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                      flgIntervento_PompeC_Raff = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTE_UTA
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                      flgIntervento_UTA_Raff = True
                End Select
             Next
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.ISO
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
             For Each s As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                Select Case s.Tipo
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UMV
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                      flgIntervento_VMC = True
                   Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                      flgIntervento_Relamping = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                      flgIntervento_BACS = True
                End Select
             Next
 
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.SIMULAZIONE
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
             For Each s As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
-               If s.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ENERGIA_RINNOVABILE Then
+               If s.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                   If s.GUIDSolareTermico <> "" Then flgIntervento_SolareTh = True
                   If s.GUIDSolareFoto <> "" Then flgIntervento_SolareFV = True
                End If
@@ -172,42 +172,42 @@ Partial Public Class clDiagnosiPerStampa
             ' while both the thermal and photovoltaic flags stay False.
             If scenario.Sostituzioni.Count > 0 Then flgIntervento_Solare = True
             'CASO DELL'INTERVENTO DI SOSTITUZIONE UNICO
-         Case Archivi.Certificazione.Scenario.E_TIPO_REN.SOSTITUZIONE
+         Case Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO
             For Each s As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                Select Case s.Tipo
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INFISSO
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                      ' An INFISSO whose structure type is RISCALD_SANITARIO counts as transparent;
                      ' every other structure type counts as opaque.
-                     If s.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.RISCALD_SANITARIO Then
+                     If s.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                         flgIntervento_Trasparente = True
                      Else
                         flgIntervento_Opaco = True
                      End If
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHERMATURE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                      flgIntervento_Schermatura = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PELLICOLE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                      flgIntervento_Pellicole = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE_RISCALDAMENTO
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                      flgIntervento_GeneratoreCentralizzato_Risc = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RIDUZIONE_POMPE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                      flgIntervento_Valvole = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.POMPE_A_PORTATA_VARIABILE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                      flgIntervento_PompeC = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTE_UTA
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                      flgIntervento_UTA_Risc = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.MANUTENZIONE_E_CONTABILIZZAZIONE_RISCALD
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                      flgIntervento_ManutContabilizzazione = True
 
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UMV
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                      flgIntervento_VMC = True
                   Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                      flgIntervento_Relamping = True
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                      flgIntervento_BACS = True
 
                   ' Unlike the SIMULAZIONE case, the solar flag is set here only when one of the
                   ' two GUIDs is filled in.
-                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ENERGIA_RINNOVABILE
+                  Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                      If s.GUIDSolareTermico <> "" Then
                         flgIntervento_SolareTh = True
                         flgIntervento_Solare = True
@@ -348,7 +348,7 @@ Partial Public Class clDiagnosiPerStampa
          Dim lastIdTermico = String.Empty
          Dim lastIdFoto = String.Empty
          For Each s As Certificazione.Sostituzione In scenario.Sostituzioni
-            If s.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ENERGIA_RINNOVABILE Then
+            If s.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                lastIdTermico = s.GUIDSolareTermico
                lastIdFoto = s.GUIDSolareFoto
             End If

@@ -132,17 +132,17 @@ Partial Public Class clDiagnosiPerStampa
                 ' Every fuel category is read with this same Nothing list and False flag; only the
                 ' category changes between calls.
                 Dim ConsideraSoloFER As List(Of Double) = Nothing
-                .Qp_BiomassaSolida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.BIOMASSESOLIDE, False, ConsideraSoloFER)
-                .Qp_BiomassaLiquida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.BIOMASSELIQUIDE, False, ConsideraSoloFER)
-                .Qp_EnergiaElettrica2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.EE, False, ConsideraSoloFER)
-                .Qp_Gas2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.GAS, False, ConsideraSoloFER)
+                .Qp_BiomassaSolida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Biomassa_solida, False, ConsideraSoloFER)
+                .Qp_BiomassaLiquida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, False, ConsideraSoloFER)
+                .Qp_EnergiaElettrica2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Energia_elettrica, False, ConsideraSoloFER)
+                .Qp_Gas2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Gas_naturale, False, ConsideraSoloFER)
                 .Qp_Gasolio2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.GASOLIO, False, ConsideraSoloFER)
                 .Qp_GPL2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.GPL, False, ConsideraSoloFER)
-                .Qp_OlioComb2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.OLIOCOMB, False, ConsideraSoloFER)
+                .Qp_OlioComb2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Olio_combustibile, False, ConsideraSoloFER)
                 .Qp_Teleriscaldamento2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, False, ConsideraSoloFER)
                 .Qp_Teleraffrescamento2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, False, ConsideraSoloFER)
                 .Qp_Carbone2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.CARBONE, False, ConsideraSoloFER)
-                .Qp_Rifiuti2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.RIFIUTI, False, ConsideraSoloFER)
+                .Qp_Rifiuti2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, False, ConsideraSoloFER)
 
 
                 .ValutazioneEcobonus.DatiInput.QualitàInverno2 = outCertificazione.Certificazione_Legge90.Indicatore_Fabbricato_Inverno
@@ -247,17 +247,17 @@ Partial Public Class clDiagnosiPerStampa
                 .QP_HW1 = outCertificazione.Qp_gl_nren
                 .EpglNRen1 = outCertificazione.Ep_gl_nren
                 Dim ConsideraSoloFER As List(Of Double) = Nothing
-                .Qp_BiomassaSolida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.BIOMASSESOLIDE, False, ConsideraSoloFER)
-                .Qp_BiomassaLiquida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.BIOMASSELIQUIDE, False, ConsideraSoloFER)
-                .Qp_EnergiaElettrica1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.EE, False, ConsideraSoloFER)
-                .Qp_Gas1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.GAS, False, ConsideraSoloFER)
+                .Qp_BiomassaSolida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Biomassa_solida, False, ConsideraSoloFER)
+                .Qp_BiomassaLiquida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, False, ConsideraSoloFER)
+                .Qp_EnergiaElettrica1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Energia_elettrica, False, ConsideraSoloFER)
+                .Qp_Gas1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Gas_naturale, False, ConsideraSoloFER)
                 .Qp_Gasolio1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.GASOLIO, False, ConsideraSoloFER)
                 .Qp_GPL1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.GPL, False, ConsideraSoloFER)
-                .Qp_OlioComb1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.OLIOCOMB, False, ConsideraSoloFER)
+                .Qp_OlioComb1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Olio_combustibile, False, ConsideraSoloFER)
                 .Qp_Teleriscaldamento1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, False, ConsideraSoloFER)
                 .Qp_Teleraffrescamento1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, False, ConsideraSoloFER)
                 .Qp_Carbone1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.CARBONE, False, ConsideraSoloFER)
-                .Qp_Rifiuti1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.RIFIUTI, False, ConsideraSoloFER)
+                .Qp_Rifiuti1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, False, ConsideraSoloFER)
 
 
                 'ECOBONUS

@@ -101,15 +101,15 @@ Partial Public Class clDiagnosiPerStampa
                 Select Case cMB.Categoria
                     Case clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
                         clCombustibile.informazioniCategoriaNew(cMB, costoBiomassaSolida, UM_Biomassa_solida, tassoCostoBiomassaSolida, pUM_Biomassa_solida, tassoBiomassaSolida)
-                    Case clCombustibile.E_CATEGORIA.ELETTRICITA
+                    Case clCombustibile.E_CATEGORIA.Energia_elettrica
                         clCombustibile.informazioniCategoriaNew(cMB, costoEnergiaElettrica, UM_EnergiaElettrica, tassoCostoEnergiaElettrica, pUM_EnergiaElettrica, tassoEnergiaElettrica)
-                    Case clCombustibile.E_CATEGORIA.GAS
+                    Case clCombustibile.E_CATEGORIA.Gas_naturale
                         clCombustibile.informazioniCategoriaNew(cMB, costoGas, UM_Gas, tassoCostoGas, pUM_Gas, tassoGas)
                     Case clCombustibile.E_CATEGORIA.GASOLIO
                         clCombustibile.informazioniCategoriaNew(cMB, costoGasolio, UM_Gasolio, tassoCostoGasolio, pUM_Gasolio, tassoGasolio)
                     Case clCombustibile.E_CATEGORIA.GPL
                         clCombustibile.informazioniCategoriaNew(cMB, costoGPL, UM_GPL, tassoCostoGPL, pUM_GPL, tassoGPL)
-                    Case clCombustibile.E_CATEGORIA.OLIOCOMB
+                    Case clCombustibile.E_CATEGORIA.Olio_combustibile
                         clCombustibile.informazioniCategoriaNew(cMB, costoOlioComb, UM_OlioComb, tassoCostoOlioComb, pUM_OlioComb, tassoOlioComb)
                     Case clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
                         clCombustibile.informazioniCategoriaNew(cMB, costoTeleriscaldamento, UM_Teleriscaldamento, tassoCostoTeleriscaldamento, pUM_Teleriscaldamento, tassoTeleriscaldamento)
@@ -117,28 +117,28 @@ Partial Public Class clDiagnosiPerStampa
                     Case clCombustibile.E_CATEGORIA.CARBONE
                         clCombustibile.informazioniCategoriaNew(cMB, costoCarbone, UM_Carbone, tassoCostoCarbone, pUM_Carbone, tassoCarbone)
 
-                    Case clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA
+                    Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                         clCombustibile.informazioniCategoriaNew(cMB, costoBiomassaLiquida, UM_Biomassa_liquida_o_gassosa, tassoCostoBiomassaLiquida, pUM_Biomassa_liquida_o_gassosa, tassoBiomassaLiquida)
 
-                    Case clCombustibile.E_CATEGORIA.RIFIUTI
+                    Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                         clCombustibile.informazioniCategoriaNew(cMB, costoRifiuti, UM_Rifiuti_solidi_urbani, tassoCostoRifiuti, pUM_Rifiuti_solidi_urbani, tassoRifiuti)
-                    Case clCombustibile.E_CATEGORIA.TERAFFRESCAMENTO
+                    Case clCombustibile.E_CATEGORIA.Teleraffrescamento
                         clCombustibile.informazioniCategoriaNew(cMB, costoTeleraffrescamento, UM_Teleraffrescamento, tassoCostoTeleraffrescamento, pUM_Teleraffrescamento, tassoTeleraffrescamento)
 
                 End Select
             Next
         Else
             clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA, costoBiomassaSolida, UM_Biomassa_solida, tassoCostoBiomassaSolida, pUM_Biomassa_solida, tassoBiomassaSolida, False, 0)
-            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.ELETTRICITA, costoEnergiaElettrica, UM_EnergiaElettrica, tassoCostoEnergiaElettrica, pUM_EnergiaElettrica, tassoEnergiaElettrica, False, 0)
-            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.GAS, costoGas, UM_Gas, tassoCostoGas, pUM_Gas, tassoGas, False, 0)
+            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Energia_elettrica, costoEnergiaElettrica, UM_EnergiaElettrica, tassoCostoEnergiaElettrica, pUM_EnergiaElettrica, tassoEnergiaElettrica, False, 0)
+            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Gas_naturale, costoGas, UM_Gas, tassoCostoGas, pUM_Gas, tassoGas, False, 0)
             clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.GASOLIO, costoGasolio, UM_Gasolio, tassoCostoGasolio, pUM_Gasolio, tassoGasolio, False, 0)
             clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.GPL, costoGPL, UM_GPL, tassoCostoGPL, pUM_GPL, tassoGPL, False, 0)
-            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.OLIOCOMB, costoOlioComb, UM_OlioComb, tassoCostoOlioComb, pUM_OlioComb, tassoOlioComb, False, 0)
+            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Olio_combustibile, costoOlioComb, UM_OlioComb, tassoCostoOlioComb, pUM_OlioComb, tassoOlioComb, False, 0)
             clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, costoTeleriscaldamento, UM_Teleriscaldamento, tassoCostoTeleriscaldamento, pUM_Teleriscaldamento, tassoTeleriscaldamento, False, 0)
             clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.CARBONE, costoCarbone, UM_Carbone, tassoCostoCarbone, pUM_Carbone, tassoCarbone, False, 0)
-            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA, costoBiomassaLiquida, UM_Biomassa_liquida_o_gassosa, tassoCostoBiomassaLiquida, pUM_Biomassa_liquida_o_gassosa, tassoBiomassaLiquida, False, 0)
-            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.RIFIUTI, costoRifiuti, UM_Rifiuti_solidi_urbani, tassoCostoRifiuti, pUM_Rifiuti_solidi_urbani, tassoRifiuti, False, 0)
-            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.TERAFFRESCAMENTO, costoTeleraffrescamento, UM_Teleraffrescamento, tassoCostoTeleraffrescamento, pUM_Teleraffrescamento, tassoTeleraffrescamento, False, 0)
+            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, costoBiomassaLiquida, UM_Biomassa_liquida_o_gassosa, tassoCostoBiomassaLiquida, pUM_Biomassa_liquida_o_gassosa, tassoBiomassaLiquida, False, 0)
+            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, costoRifiuti, UM_Rifiuti_solidi_urbani, tassoCostoRifiuti, pUM_Rifiuti_solidi_urbani, tassoRifiuti, False, 0)
+            clCombustibile.informazioniCategoria(clCombustibile.E_CATEGORIA.Teleraffrescamento, costoTeleraffrescamento, UM_Teleraffrescamento, tassoCostoTeleraffrescamento, pUM_Teleraffrescamento, tassoTeleraffrescamento, False, 0)
 
         End If
 

@@ -143,17 +143,17 @@ Partial Public Class clDiagnosiPerStampa
 
         ' The units are read into class fields on every call and are used only as text inside the
         ' row labels of the consumption table.
-        pUM_Biomassa_solida = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.BiomassaSolida)
-        pUM_EnergiaElettrica = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.EnergiaElettrica)
-        pUM_Gas = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Gas)
+        pUM_Biomassa_solida = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Biomassa_solida)
+        pUM_EnergiaElettrica = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Energia_elettrica)
+        pUM_Gas = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Gas_naturale)
         pUM_Gasolio = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Gasolio)
         pUM_GPL = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.GPL)
-        pUM_OlioComb = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Olio)
+        pUM_OlioComb = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Olio_combustibile)
         pUM_Teleriscaldamento = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Teleriscaldamento)
         pUM_Teleraffrescamento = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Teleraffrescamento)
         pUM_Carbone = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Carbone)
-        pUM_Rifiuti_solidi_urbani = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.RifiutiSolidiUrbani)
-        pUM_Biomassa_liquida_o_gassosa = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.BiomassaLiquidaOgassosa)
+        pUM_Rifiuti_solidi_urbani = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Rifiuti_solidi_urbani)
+        pUM_Biomassa_liquida_o_gassosa = controllocombustibile.UM_Consumo_PerCategoria(controllocombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
 
         'Biomassa solida
         If pScenarioSelezionatoDallUtente.Consumo_BiomassaSolida1 > 0 OrElse pScenarioSelezionatoDallUtente.Consumo_BiomassaSolida2 > 0 Then
@@ -342,7 +342,7 @@ Partial Public Class clDiagnosiPerStampa
             ' applies the identical filter, so the rows of opaco and opaco2 come out in the same
             ' order, one per measure. The two filters must be changed together.
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UnitàSchermatura AndAlso pSostituzione.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.Posteriore Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso pSostituzione.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     pDataset.Tables("opaco").Rows.Add(pSostituzione.TestoSostituzione, pSostituzione.DescPrima, pSostituzione.DescDopo)
                 End If
             Next
@@ -366,7 +366,7 @@ Partial Public Class clDiagnosiPerStampa
             ' One row per opaque measure: area, U before and after, unit cost, fixed cost and
             ' total, all with two decimals.
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UnitàSchermatura AndAlso pSostituzione.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.Posteriore Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso pSostituzione.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     pDataset.Tables("opaco2").Rows.Add(pSostituzione.DescDopo, _
                                                        pSostituzione.Area.ToString("N2"), _
                                                        pSostituzione.Uprima.ToString("N2"), pSostituzione.Udopo.ToString("N2"), _
@@ -396,7 +396,7 @@ Partial Public Class clDiagnosiPerStampa
             ' Window measures are the UnitàSchermatura replacements with TipoStruttura Posteriore.
             ' This filter must match the one in the fin2 loop so the two tables line up.
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UnitàSchermatura AndAlso pSostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Posteriore Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso pSostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     pDataset.Tables("fin").Rows.Add(pSostituzione.TestoSostituzione, pSostituzione.DescPrima, pSostituzione.DescDopo)
                 End If
             Next
@@ -418,7 +418,7 @@ Partial Public Class clDiagnosiPerStampa
             alfields.Add(hfields)
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UnitàSchermatura AndAlso pSostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Posteriore Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso pSostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                     pDataset.Tables("fin2").Rows.Add(pSostituzione.DescDopo, _
                                                  pSostituzione.Area.ToString("N2"), _
                                                   pSostituzione.Uprima.ToString("N2"), pSostituzione.Udopo.ToString("N2"), _
@@ -451,7 +451,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.FinestraSchermatura Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
 
                     ' The dictionary is created only when a shading measure exists. If it stays
                     ' Nothing, the window query below is skipped and the schermatura group merges
@@ -464,7 +464,7 @@ Partial Public Class clDiagnosiPerStampa
                     ' other measure is stored once for each window GUID in Estensione. The
                     ' ContainsKey test keeps the first measure found for each key, so when several
                     ' measures touch the same window the earliest one in Sostituzioni wins.
-                    If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutti Then
+                    If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                         'tutti
                         If Not pSchermatureFinestre.ContainsKey("") Then pSchermatureFinestre.Add("", pSostituzione.Schermatura)
                     Else
@@ -543,7 +543,7 @@ Partial Public Class clDiagnosiPerStampa
             alfields.Add(hfields)
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.FinestraSchermatura Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
 
                     ' schermatura2 has one row per measure, not per window. settaSchermature
                     ' rewrites both position strings for each measure before its row is added.
@@ -576,11 +576,11 @@ Partial Public Class clDiagnosiPerStampa
             Dim pPellicoleFinestre As Dictionary(Of String, ApplicazionePellicola) = Nothing
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE Then
                     If pPellicoleFinestre Is Nothing Then pPellicoleFinestre = New Dictionary(Of String, ApplicazionePellicola)
                     ' Same keying as for shading: Tutti films go under the empty key, the others
                     ' under each window GUID, and the first film found for a key is kept.
-                    If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutti Then
+                    If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                         'tutti
                         If Not pPellicoleFinestre.ContainsKey("") Then pPellicoleFinestre.Add("", pSostituzione.Pellicola)
                     Else
@@ -640,7 +640,7 @@ Partial Public Class clDiagnosiPerStampa
             alfields.Add(hfields)
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Pellicola Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE Then
 
                     pDataset.Tables("pellicole2").Rows.Add(pSostituzione.TestoSostituzione, _
                                                     pSostituzione.CostoIntervento.CostoUnitario.ToString("N2"), pSostituzione.CostoIntervento.CostoAggiuntivo.ToString("N2"), pSostituzione.CostoOutput.ToString("N2"))
@@ -656,7 +656,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
 
                     Dim pCentrale_Ante As Archivi.cl_CentraleTermica = edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
                     pCentrale_Ante.Carica_INPUT_Generatori(edificio, pProgettoCorrente, pFoldertemp, Nothing)
@@ -724,9 +724,9 @@ Partial Public Class clDiagnosiPerStampa
                                         If pSistema.GUID = pCentrale.GUID_SI_H Then
 
                                             Select Case pSistema.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     pStringaTipoSI = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     pStringaTipoSI = "Acqua"
                                                 Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     pStringaTipoSI = "Diretto"
@@ -781,9 +781,9 @@ Partial Public Class clDiagnosiPerStampa
                                         If pSistema.GUID = pCentrale.GUID_SI_H Then
 
                                             Select Case pSistema.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     pStringaTipoSI = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     pStringaTipoSI = "Acqua"
                                                 Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     pStringaTipoSI = "Diretto"
@@ -830,7 +830,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.ValvolaRegolazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE Then
                     pDataset.Tables("Termreg").Rows.Add(pSostituzione.TestoSostituzione, pSostituzione.Descrizione)
                 End If
 
@@ -863,7 +863,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.ValvolaRegolazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE Then
                     pValvolaremp.Carica(pSostituzione.fileValvoleRegolazione)
 
                     '   valori dal file caricato
@@ -912,7 +912,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PompaCircolazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
                     pDataset.Tables("pompe_circ").Rows.Add(pSostituzione.TestoSostituzione, pSostituzione.DescPrima)
                 End If
 
@@ -936,7 +936,7 @@ Partial Public Class clDiagnosiPerStampa
             Dim Aux_Funz As String = ""
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PompaCircolazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
 
                     ' Aux_Funz is declared before the loop and keeps the previous measure's text
                     ' when Ausiliari_Funzionamento matches neither listed value.
@@ -991,7 +991,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UTAriscaldamento Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA Then
 
                     Dim pCentrale_Ante As Archivi.cl_UTA = edificio.UTA.Find(pSostituzione.GUIDCentraleDaSostuire)
                     ' UTA replacements whose old unit does not serve heating are left out of
@@ -1047,7 +1047,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Contabilizzazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE Then
 
                     pDataset.Tables("contab").Rows.Add(pSostituzione.TestoSostituzione, "Descrizione", pSostituzione.CostoIntervento.CostoUnitario.ToString("N2"), pSostituzione.CostoIntervento.CostoAggiuntivo.ToString("N2"), pSostituzione.CostoOutput.ToString("N2"))
                 End If
@@ -1061,7 +1061,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     Dim pCentrale_Ante As Archivi.cl_CentraleTermica = edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
                     pCentrale_Ante.Carica_INPUT_Generatori(edificio, pProgettoCorrente, pFoldertemp, Nothing)
                     ' In the cooling section, replacements whose old central does not serve
@@ -1119,9 +1119,9 @@ Partial Public Class clDiagnosiPerStampa
                                         If pSistema.GUID = pCentrale.GUID_SI_C Then
 
                                             Select Case pSistema.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     pStringaTipoSI = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     pStringaTipoSI = "Acqua"
                                                 Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     pStringaTipoSI = "Diretto"
@@ -1175,9 +1175,9 @@ Partial Public Class clDiagnosiPerStampa
                                         If pSistema.GUID = pCentrale.GUID_SI_C Then
 
                                             Select Case pSistema.Tipologia
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                     pStringaTipoSI = "Aria"
-                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AcquaCalda
+                                                Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                     pStringaTipoSI = "Acqua"
                                                 Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                     pStringaTipoSI = "Diretto"
@@ -1224,7 +1224,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PompaCircolazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
                     pDataset.Tables("pompe_circ").Rows.Add(pSostituzione.TestoSostituzione, pSostituzione.DescPrima)
                 End If
 
@@ -1248,7 +1248,7 @@ Partial Public Class clDiagnosiPerStampa
             Dim Aux_Funz As String = ""
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PompaCircolazione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then
 
                     Select Case pSostituzione.Ausiliari_Funzionamento
                         Case Archivi.cl_SistemaAusiliariBase.E_AUSILIARI_FUNZIONAMENTO.FunzionamentoContinuoPortataCostante
@@ -1301,7 +1301,7 @@ Partial Public Class clDiagnosiPerStampa
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UTAriscaldamento Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA Then
 
                     Dim pCentrale_Ante As Archivi.cl_UTA = edificio.UTA.Find(pSostituzione.GUIDCentraleDaSostuire)
                     ' UTA replacements whose old unit does not serve cooling are left out of
@@ -1364,7 +1364,7 @@ Partial Public Class clDiagnosiPerStampa
             Dim n_precool_nu As String = ""
             Dim tipobatt_nu As String = ""
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Ventilazione_Meccanica_Sostituzione Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA Then
                     ' Each measure deserializes its own ventilation collection from
                     ' VentilazioneGenerale. The collection needs at least three entries: entries
                     ' 0, 1 and 2 supply the three recovery efficiencies, and every other column
@@ -1416,7 +1416,7 @@ Partial Public Class clDiagnosiPerStampa
             alfields.Add(hfields)
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RiqualificazioneIllumInterno Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING Then
 
                     ' The relamping flags are printed as "X" or a blank so the template can show
                     ' them as ticks.
@@ -1445,7 +1445,7 @@ Partial Public Class clDiagnosiPerStampa
 
             ' Ill_int uses the same filter as gILL, so its rows follow the same measure order.
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RiqualificazioneIllumInterno Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING Then
 
                     pDataset.Tables("Ill_int").Rows.Add(tipoLampadaDaIndiceAString(pSostituzione.Relamping_Interno_StatoDiFatto), _
                                                         pSostituzione.Relamping_Interno_Efficienza_Prima.ToString("N2"), _
@@ -1470,7 +1470,7 @@ Partial Public Class clDiagnosiPerStampa
             alfields.Add(hfields)
 
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RiqualificazioneIllumInterno Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING Then
 
                     pDataset.Tables("Ill_ext").Rows.Add(tipoLampadaDaIndiceAString(pSostituzione.Relamping_Esterno_StatoDiFatto), _
                                                         pSostituzione.Relamping_Esterno_Efficienza_Prima.ToString("N2"), _
@@ -1516,7 +1516,7 @@ Partial Public Class clDiagnosiPerStampa
             Dim varBACS As Object() = Nothing
             Dim pimmagine As System.Drawing.Image
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                     Dim pPathClasseEfficienza As String
                     ' The computed efficiency-class image in folderTemp is used when it exists;
@@ -1593,7 +1593,7 @@ Partial Public Class clDiagnosiPerStampa
             ' the table merges with no rows.
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) Or (pDiagnosi Is Nothing AndAlso Not prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
                 For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                         ' Rows.Add assigns by position, so the value list must hold one item per
                         ' CancBACS_H column in column order, which is 22 here.
@@ -1623,7 +1623,7 @@ Partial Public Class clDiagnosiPerStampa
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013) Or (pDiagnosi Is Nothing AndAlso Not prog.EdificioNonDotatoDiImpianto_ACS_2013) Then
                 For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                         ' The ACS list must match the 8 CancBACS_W columns in order.
                         varBACS_Cancello = clStampaBACS.GetValuesBACS_W(pSostituzione.BACS).ToArray
@@ -1664,7 +1664,7 @@ Partial Public Class clDiagnosiPerStampa
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) Or (pDiagnosi Is Nothing AndAlso Not prog.EdificioNonDotatoDiImpianto_RAFF_2013) Then
                 For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                         ' The cooling list must match the 20 CancBACS_C columns in order.
                         varBACS_Cancello = clStampaBACS.GetValuesBACS_C(pSostituzione.BACS).ToArray
@@ -1705,7 +1705,7 @@ Partial Public Class clDiagnosiPerStampa
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013) Or (pDiagnosi Is Nothing AndAlso Not prog.EdificioNonDotatoDiImpianto_VENT_2013) Then
                 For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                         ' The ventilation list must match the 20 CancBACS_V columns in order.
                         varBACS_Cancello = clStampaBACS.GetValuesBACS_V(pSostituzione.BACS).ToArray
@@ -1730,7 +1730,7 @@ Partial Public Class clDiagnosiPerStampa
 
             If (pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013) Or (pDiagnosi Is Nothing AndAlso Not prog.EdificioNonDotatoDiImpianto_ILL_2013) Then
                 For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                         ' The lighting list must match the 4 CancBACS_L columns in order.
                         varBACS_Cancello = clStampaBACS.GetValuesBACS_L(pSostituzione.BACS).ToArray
@@ -1758,7 +1758,7 @@ Partial Public Class clDiagnosiPerStampa
                 OrElse _
                 ((pDiagnosi IsNot Nothing AndAlso Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013) Or (pDiagnosi Is Nothing AndAlso Not prog.EdificioNonDotatoDiImpianto_RAFF_2013)) Then
                 For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS Then
+                    If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                         ' The list must match the 2 CancBACS_scherm columns.
                         varBACS_Cancello = clStampaBACS.GetValuesBACS_Fin(pSostituzione.BACS).ToArray

@@ -22,7 +22,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim arrayPiastrella As List(Of Archivi.Certificazione.Sostituzione) = New List(Of Archivi.Certificazione.Sostituzione)
 
         For Each piastrella As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-            If piastrella.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.piastrella Then
+            If piastrella.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                 If piastrella.GUIDSolareFoto <> "" Then
                     ' If more than one plant has the same GUID, the intervention is added once per
                     ' match.
@@ -86,7 +86,7 @@ Partial Public Class clDiagnosiPerStampa
             ' This lists every panel intervention in the scenario, not only the current one, so
             ' the same list appears in each plant section.
             For Each intervento As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If intervento.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.piastrella Then
+                If intervento.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                     ds.Tables("gSolare").Rows.Add(intervento.TestoSostituzione)
 
                 End If

@@ -58,7 +58,7 @@ Partial Public Class clDiagnosiPerStampa
         ' f is the position in Costi and also the column of ValoriAttualizzati. Negative
         ' incentives are taken at the last year of the period.
         For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
-            If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f).Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivo Then
+            If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f).Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivi Then
                 If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f).Costo < 0 Then
                     ' Each negative incentive's discounted value is subtracted from the global
                     ' cost. If that value is negative, the "Complessivo" figure is the cost before
@@ -196,14 +196,14 @@ Partial Public Class clDiagnosiPerStampa
 
         costoTotaleInizaile = 0
 
-        Dim cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostoSmaltimento)
+        Dim cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento)
         If Not cCosti_Calcolo Is Nothing AndAlso cCosti_Calcolo.Count > 0 Then
             ' CostiPerTipo only decides whether the section is filled. The loop walks the full
             ' Costi list because f must be the item's position in Costi, which is the second index
             ' of ValoriFinali and ValoriAttualizzati.
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                 Dim item As clCosto_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f)
-                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostoSmaltimento Then
+                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiSmaltimento Then
                     ' The year index is capped at the end of the period so Rd and the value arrays
                     ' are never read past Periodo. For example, AnnoFine 15 and Periodo 30 give
                     ' 15, while AnnoFine 40 gives 30.
@@ -237,13 +237,13 @@ Partial Public Class clDiagnosiPerStampa
 
         costoTotaleInizaile = 0
 
-        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostoPeriodico)
+        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici)
         If Not cCosti_Calcolo Is Nothing AndAlso cCosti_Calcolo.Count > 0 Then
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                 Dim item As clCosto_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f)
                 ' Only periodic entries with a positive cost are listed here. Entries at or below
                 ' zero appear in the revenue table below.
-                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostoPeriodico AndAlso item.Costo > 0 Then
+                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici AndAlso item.Costo > 0 Then
                     Dim anno As Integer = IIf(item.AnnoFine < pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, item.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo)
                     ' Values go into columns by position, not by name. The order is description,
                     ' cost, AnnoFine, fpv factor, then discounted value at the capped year.
@@ -272,14 +272,14 @@ Partial Public Class clDiagnosiPerStampa
 
         costoTotaleInizaile = 0
 
-        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.RicavoPeriodico)
+        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.RicaviPeriodici)
         If Not cCosti_Calcolo Is Nothing AndAlso cCosti_Calcolo.Count > 0 Then
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                 Dim item As clCosto_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f)
                 ' A revenue is a periodic entry with Costo <= 0. A zero-cost periodic entry lands
                 ' here and not among the costs, so each entry appears in exactly one of the two
                 ' tables.
-                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostoPeriodico AndAlso item.Costo <= 0 Then
+                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiPeriodici AndAlso item.Costo <= 0 Then
                     Dim anno As Integer = IIf(item.AnnoFine < pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, item.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo)
                     dataSet.Tables("15459RicaviPeriodici").Rows.Add(item.Descrizione, item.Costo.ToString("N2"), item.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.fpv(anno).ToString("N3"), (pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(anno, f).ToString("N2")))
                     costoTotaleInizaile += pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.ValoriAttualizzati(anno, f)
@@ -306,11 +306,11 @@ Partial Public Class clDiagnosiPerStampa
 
         costoTotaleInizaile = 0
 
-        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostoUnaTantum)
+        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum)
         If Not cCosti_Calcolo Is Nothing AndAlso cCosti_Calcolo.Count > 0 Then
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                 Dim item As clCosto_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f)
-                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostoUnaTantum Then
+                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiUnaTantum Then
                     Dim anno As Integer = IIf(item.AnnoFine < pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo, item.AnnoFine, pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput.Periodo)
                     ' The year shown is AnnoInizio, but the rate and the final value are read at
                     ' min(AnnoFine, Periodo).
@@ -340,11 +340,11 @@ Partial Public Class clDiagnosiPerStampa
 
         costoTotaleInizaile = 0
 
-        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostoIniziale)
+        cCosti_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali)
         If Not cCosti_Calcolo Is Nothing AndAlso cCosti_Calcolo.Count > 0 Then
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                 Dim item As clCosto_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f)
-                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostoIniziale Then
+                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.CostiIniziali Then
                     ' This is the fraction of the current life cycle already used when the period
                     ' ends. Periodo 30 and AnnoFine 20 give 10 / 20 = 0.50. An AnnoFine of zero
                     ' leaves no defined value.
@@ -381,11 +381,11 @@ Partial Public Class clDiagnosiPerStampa
 
         ' The query is only a gate. Count enumerates it once, and rows are then taken from Costi
         ' by position, with the same filter repeated inside.
-        cCosti_Calcolo = (From x In pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.Incentivo) Where x.Costo < 0)
+        cCosti_Calcolo = (From x In pScenarioSelezionatoDallUtente.ValutazioneEconomica.CostiPerTipo(clCosto_Calcolo.E_TIPO_COSTO.Incentivi) Where x.Costo < 0)
         If Not cCosti_Calcolo Is Nothing AndAlso cCosti_Calcolo.Count > 0 Then
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
                 Dim item As clCosto_Calcolo = pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f)
-                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivo Then
+                If item.Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivi Then
                     If item.Costo < 0 Then
                         ' Every deduction uses the fpv factor and the discounted value at the end
                         ' of the period, not at its own AnnoFine.
@@ -491,7 +491,7 @@ Partial Public Class clDiagnosiPerStampa
         With pScenarioSelezionatoDallUtente.ValutazioneEconomica.DatiOutput
             Regolabile = 0
             For f = 0 To pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi.Count - 1
-                If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f).Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivo Then
+                If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f).Tipo = clCosto_Calcolo.E_TIPO_COSTO.Incentivi Then
                     If pScenarioSelezionatoDallUtente.ValutazioneEconomica.Costi(f).Costo < 0 Then
                         ' The deduction total is rebuilt from zero, with the sign reversed and
                         ' indexed by DatiInput.Periodo. The earlier sum used DatiOutput.Periodo. A

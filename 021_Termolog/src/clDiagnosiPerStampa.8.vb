@@ -470,7 +470,7 @@ Partial Public Class clDiagnosiPerStampa
         ' Loaded once, in the order set by the user. The same collection feeds both the thermal
         ' bridge attachment (code "6"/"12") and the FEM attachment (code "13"/"14").
         Dim listaPontiTermici As New TERMOLOG.Archivi.Elementi.clCollezionePontiTermici
-        listaPontiTermici.RetrieveFromDB(ClGlobal.File_DB, TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.DA_UTENTE, "", False, False, False)
+        listaPontiTermici.RetrieveFromDB(ClGlobal.File_DB, TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.naturale, "", False, False, False)
         caricaMigliorate()
         If listaAllegati.Contains("0") Then
             If Not IsNothing(progress) Then
@@ -619,7 +619,7 @@ Partial Public Class clDiagnosiPerStampa
                     ' If a scenario holds more than one solar substitution, the GUIDs of the last
                     ' one win.
                     For Each so As TERMOLOG.Archivi.Certificazione.Sostituzione In sc.Sostituzioni
-                        If so.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare Then
+                        If so.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                             guidT = so.GUIDSolareTermico
                             guidP = so.GUIDSolareFoto
                         End If

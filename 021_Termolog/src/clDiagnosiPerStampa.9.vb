@@ -22,12 +22,12 @@ Partial Public Class clDiagnosiPerStampa
             If Not (ScenarioCollettivo Is Nothing) Then
                 If ScenarioCollettivo.HaSostituzioneDiStruttura Then
                     For k As Integer = 0 To ScenarioCollettivo.Sostituzioni.Count - 1
-                        If ScenarioCollettivo.Sostituzioni(k).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA Then
+                        If ScenarioCollettivo.Sostituzioni(k).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                             Select Case ScenarioCollettivo.Sostituzioni(k).TipoStruttura
 
                                 ' This range relies on the declared order of E_TIPO_STRUTTURAS, so
                                 ' reordering that enum changes which structure types land here.
-                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPACA_ORIZZONTALE To Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VETRO
+                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE To Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
                                     ' A positive IdDopo is an opaque structure id. Anything else
                                     ' is a preset structure stored negated, so -12 is kept as 12,
@@ -43,7 +43,7 @@ Partial Public Class clDiagnosiPerStampa
                                     End If
 
                                 ' Window ids are stored as they are, with no split on the sign.
-                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TRASPARENTE
+                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                     If Not listaIDSerramentiMigliorate.Contains(ScenarioCollettivo.Sostituzioni(k).IdDopo) Then
                                         listaIDSerramentiMigliorate.Add(ScenarioCollettivo.Sostituzioni(k).IdDopo)
                                     End If
@@ -65,10 +65,10 @@ Partial Public Class clDiagnosiPerStampa
         If Not (ScenarioCollettivo Is Nothing) Then
             If ScenarioCollettivo.HaSostituzioneDiStruttura Then
                 For k As Integer = 0 To ScenarioCollettivo.Sostituzioni.Count - 1
-                    If ScenarioCollettivo.Sostituzioni(k).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA Then
+                    If ScenarioCollettivo.Sostituzioni(k).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                         Select Case ScenarioCollettivo.Sostituzioni(k).TipoStruttura
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.OPACA_ORIZZONTALE To Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VETRO
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE To Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
                                 If ScenarioCollettivo.Sostituzioni(k).IdDopo > 0 Then
                                     If Not listaIDOpacheMigliorate.Contains(ScenarioCollettivo.Sostituzioni(k).IdDopo) Then
@@ -80,7 +80,7 @@ Partial Public Class clDiagnosiPerStampa
                                     End If
                                 End If
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TRASPARENTE
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                 If Not listaIDSerramentiMigliorate.Contains(ScenarioCollettivo.Sostituzioni(k).IdDopo) Then
                                     listaIDSerramentiMigliorate.Add(ScenarioCollettivo.Sostituzioni(k).IdDopo)
                                 End If

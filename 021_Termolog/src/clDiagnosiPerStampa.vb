@@ -86,12 +86,12 @@ Partial Public Class clDiagnosiPerStampa
 
         If pDiagnosi IsNot Nothing Then
             pathFileCertificazione = ctrDiagnosi.NomeXML_Diagnosi(pFoldertemp, frmDiagnosi.E_FASE.STATO_DI_FATTO, pGUID_CERTIFICAZIONE)
-            outCertificazione = New clCertificazione_OUTPUT("", pFoldertemp, pGUID_CERTIFICAZIONE, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.NON_DEFINITO, False)
+            outCertificazione = New clCertificazione_OUTPUT("", pFoldertemp, pGUID_CERTIFICAZIONE, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             ' If the as-is XML is missing, the freshly constructed output is kept unloaded.
             If File.Exists(pathFileCertificazione) Then outCertificazione.CaricaDaXML(pathFileCertificazione)
             pathFileCertificazione = ctrDiagnosi.NomeXML_Diagnosi(pFoldertemp, frmDiagnosi.E_FASE.STATO_DI_FATTO_TAILORED, pGUID_CERTIFICAZIONE)
             ' Differs from the as-is output only in the seventh argument set to True.
-            outTAILORED = New clCertificazione_OUTPUT("", pFoldertemp, pGUID_CERTIFICAZIONE, False, False, False, True, "", Archivi.ClGlobal.E_COSA_CALCOLO.NON_DEFINITO, False)
+            outTAILORED = New clCertificazione_OUTPUT("", pFoldertemp, pGUID_CERTIFICAZIONE, False, False, False, True, "", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             If File.Exists(pathFileCertificazione) Then outTAILORED.CaricaDaXML(pathFileCertificazione)
 
             ' Overrides the normalizza value passed to the constructor.
@@ -99,7 +99,7 @@ Partial Public Class clDiagnosiPerStampa
         Else
             ' Without a diagnosis, the as-is results are keyed on the current building's GUID
             ' instead of pGUID_CERTIFICAZIONE. In that case outTAILORED stays Nothing.
-            outCertificazione = New clCertificazione_OUTPUT("", pFoldertemp, ClGlobal.edificio.GUID, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.NON_DEFINITO, False)
+            outCertificazione = New clCertificazione_OUTPUT("", pFoldertemp, ClGlobal.edificio.GUID, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             outCertificazione.CaricaDaXML()
         End If
 

@@ -90,16 +90,16 @@ Partial Public Class clProgettoDinamicoPerStampa
                                       uiv.Superficie_2013.ToString("N2"),
                                      uiv.VolumeLordo_H_2013.ToString("N2"),
                                      uiv.SsuV_2013.ToString("N2"),
-                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.SOLO_V, uiv.GUID, ClGlobal.edificio).ToString("N2"),
-                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.SOLO_V, uiv.GUID, ClGlobal.edificio).ToString("N2"))
+                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.UI, uiv.GUID, ClGlobal.edificio).ToString("N2"),
+                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.UI, uiv.GUID, ClGlobal.edificio).ToString("N2"))
         Next
 
         dataset.Tables("UISeV").Rows.Add("Intero edificio",
                                      ClGlobal.edificio.Superficie_2013.ToString("N2"),
                                      ClGlobal.edificio.VolumeLordo_H_2013.ToString("N2"),
                                      ClGlobal.edificio.SsuV_2013.ToString("N2"),
-                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.INTERO_EDIFICIO, "", ClGlobal.edificio).ToString("N2"),
-                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.INTERO_EDIFICIO, "", ClGlobal.edificio).ToString("N2"))
+                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.TUTTO, "", ClGlobal.edificio).ToString("N2"),
+                                     pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.TUTTO, "", ClGlobal.edificio).ToString("N2"))
 
         wdoc.MailMerge.ExecuteNestedGroup(dataset, einclGroups)
 
@@ -111,12 +111,12 @@ Partial Public Class clProgettoDinamicoPerStampa
         'CARICO TUTTE LE STRUTTURE PRECALCOLATE
         Dim listaprecalc As New Archivi.Elementi.clCollezionePrecalcolate()
 
-        listaprecalc.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, pFoldertemp, Archivi.Elementi.clCollezionePrecalcolate.E_ORDINA_PRECAL.TUTTI, "", False, False)
+        listaprecalc.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, pFoldertemp, Archivi.Elementi.clCollezionePrecalcolate.E_ORDINA_PRECAL.naturale, "", False, False)
 
 
         'CARICO TUTTE LE SERRAMENTI
         Dim listaSerr As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
-        listaSerr.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.NESSUNO, "", False, False)
+        listaSerr.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.naturale, "", False, False)
 
 
         '''''''''''''''''''''''''''''''''''''
@@ -158,7 +158,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         For Each pr As Archivi.Elementi.Precalcolata In listaprecalc
 
-            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.paretePrecalc Then
+            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE Then
                 dataset.Tables("pareti").Rows.Add(pr.Nome,
                                          pr.DisperdeVerso.Replace(" riscaldato", ""),
                                          pr.ClasseStringa,
@@ -222,7 +222,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         Next
 
         For Each pr As Archivi.Elementi.Precalcolata In listaprecalc
-            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.coperturaPrecalc Then
+            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA Then
                 dataset.Tables("coperture").Rows.Add(pr.Nome,
                                         pr.DisperdeVerso.Replace(" riscaldato", ""),
                                         pr.ClasseStringa,
@@ -291,8 +291,8 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         For Each pr As Archivi.Elementi.Precalcolata In listaprecalc
 
-            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.solaioPrecalc OrElse
-                pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.sottotettoPrecalc Then
+            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO OrElse
+                pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO Then
 
                 dataset.Tables("solai").Rows.Add(pr.Nome,
                                             pr.DisperdeVerso.Replace(" riscaldato", ""),
@@ -357,8 +357,8 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         For Each pr As Archivi.Elementi.Precalcolata In listaprecalc
 
-            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.portaPrecalc OrElse
-               pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.cassonettoPrecalc Then
+            If pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PORTA OrElse
+               pr.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO Then
 
                 dataset.Tables("portecassonetti").Rows.Add(pr.Nome,
                                          pr.DisperdeVerso.Replace(" riscaldato", ""),
@@ -526,9 +526,9 @@ Partial Public Class clProgettoDinamicoPerStampa
                             For Each sis As cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                                 If sis.GUID = ctt.GUID_SI_H Then
                                     Select Case sis.Tipologia
-                                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SI_aria_H : fluidogen = "Aria"
-                                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SI_acqua_H : fluidogen = "Acqua"
-                                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SI_diretto_H : fluidogen = "Diretto"
+                                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : fluidogen = "Aria"
+                                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : fluidogen = "Acqua"
+                                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : fluidogen = "Diretto"
                                     End Select
                                     Exit For
                                 End If
@@ -612,9 +612,9 @@ Partial Public Class clProgettoDinamicoPerStampa
                                     For Each sis As cl_SistemaImpiantistico_C In ClGlobal.edificio.SistemiImpiantistici_C
                                         If sis.GUID = ctt.GUID_SI_C Then
                                             Select Case sis.Tipologia
-                                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SI_aria_H : fluidogen = "Aria"
-                                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SI_acqua_H : fluidogen = "Acqua"
-                                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SI_diretto_H : fluidogen = "Diretto"
+                                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : fluidogen = "Aria"
+                                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : fluidogen = "Acqua"
+                                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : fluidogen = "Diretto"
                                             End Select
                                             Exit For
                                         End If
@@ -824,7 +824,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         'CARICO TUTTE LE ZONE RISCALDATE PER TUTTI I SERVIZI DA USARE
         Dim listaZonerisc As New Archivi.Edificio.clCollezione_ZoneRiscaldate(pProgettoCorrente, pFoldertemp, False)
-        listaZonerisc.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZONE_DAG, ClGlobal.edificio, "", True, False, False)
+        listaZonerisc.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, False, False)
         Dim currLocaleVMC = 0
 
 
@@ -835,7 +835,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim PortataMec = tmpVMC.PortataDiretta.PortataMeccanica
                     ' Only services with mechanical ventilation of the forced type produce a row.
                     If tmpVMC.boolVentilazioneMeccanica = True Then
-                        If PortataMec.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.VentFOrzata Then
+                        If PortataMec.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata Then
                             dataset.Tables("gVMC").Rows.Add(tmpZona.Descrizione, 'zona
                                                     tmpLoc.Descrizione, 'locale
                                                     tmpVMC.Waux.ToString("N2"), 'pot el
@@ -1013,14 +1013,14 @@ dopo_vmc:
                                 If Not indexVERSO < 0 Then DictEnergie("Pareti")(indexVERSO) += DisperDiZonaImm.OutINV.H_Risc(0)
 
                                 dictFabbisognoChart1("Coefficiente H")(0) += DisperDiZonaImm.OutINV.H_Risc(0)
-                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PARETE_VERT
+                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(0) Is Nothing Then dictFabbisognoChart1("Limite")(0) = 0
                                     ' The limit is the net area times the limit U, summed per
                                     ' slot. For example, 20 m² × 0.30 W/m²K adds 6.0 W/K.
                                     ' Structures with a zero or negative btrx_Risc_2013 still add
                                     ' to H, but they add nothing to the limit.
-                                    dictFabbisognoChart1("Limite")(0) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(0) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 ' Bridges attached to this structure are found by scanning the
@@ -1043,7 +1043,7 @@ dopo_vmc:
                                 ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTO
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(1) Is Nothing Then dictFabbisognoChart1("Limite")(1) = 0
-                                    dictFabbisognoChart1("Limite")(1) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(1) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 If Not String.IsNullOrEmpty(DisperDiZonaImm.GUIDStrutturaAssociata) Then
@@ -1060,10 +1060,10 @@ dopo_vmc:
                             Case "Soffitto"
 
                                 dictFabbisognoChart1("Coefficiente H")(2) += DisperDiZonaImm.OutINV.H_Risc(0)
-                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SOFFITTO_STANZIONONRISC
+                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(2) Is Nothing Then dictFabbisognoChart1("Limite")(2) = 0
-                                    dictFabbisognoChart1("Limite")(2) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(2) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 If Not String.IsNullOrEmpty(DisperDiZonaImm.GUIDStrutturaAssociata) Then
@@ -1082,10 +1082,10 @@ dopo_vmc:
                                 ' Roofs share slot 2 with ceilings, but they use their own limit
                                 ' category.
                                 dictFabbisognoChart1("Coefficiente H")(2) += DisperDiZonaImm.OutINV.H_Risc(0)
-                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SUPERNOCONTROLLI
+                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(2) Is Nothing Then dictFabbisognoChart1("Limite")(2) = 0
-                                    dictFabbisognoChart1("Limite")(2) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(2) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 If Not String.IsNullOrEmpty(DisperDiZonaImm.GUIDStrutturaAssociata) Then
@@ -1104,10 +1104,10 @@ dopo_vmc:
                                 If Not indexVERSO < 0 Then DictEnergie("Porte e cassonetti")(indexVERSO) += DisperDiZonaImm.OutINV.H_Risc(0)
 
                                 dictFabbisognoChart1("Coefficiente H")(3) += DisperDiZonaImm.OutINV.H_Risc(0)
-                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PORTA_O_ZOCCOLO
+                                ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(3) Is Nothing Then dictFabbisognoChart1("Limite")(3) = 0
-                                    dictFabbisognoChart1("Limite")(3) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(3) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 If Not String.IsNullOrEmpty(DisperDiZonaImm.GUIDStrutturaAssociata) Then
@@ -1130,7 +1130,7 @@ dopo_vmc:
                                 dictFabbisognoChart1("Coefficiente H")(4) += DisperDiZonaImm.OutINV.H_Risc(0)
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(4) Is Nothing Then dictFabbisognoChart1("Limite")(4) = 0
-                                    dictFabbisognoChart1("Limite")(4) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Finestra(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(4) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Finestra(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 If Not String.IsNullOrEmpty(DisperDiZonaImm.GUIDStrutturaAssociata) Then
@@ -1163,7 +1163,7 @@ dopo_vmc:
                                 ulimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTO
                                 If dbl_Uld > 0 Then
                                     If dictFabbisognoChart1("Limite")(6) Is Nothing Then dictFabbisognoChart1("Limite")(6) = 0
-                                    dictFabbisognoChart1("Limite")(6) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.GENERALE)
+                                    dictFabbisognoChart1("Limite")(6) += DisperDiZonaImm.AreaNetta * ulimite.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
                                 End If
                                 If Not String.IsNullOrEmpty(DisperDiZonaImm.GUIDStrutturaAssociata) Then

@@ -222,7 +222,7 @@ Partial Public Class clProgettoDinamicoPerStampa
             ' The under/overheating table is merged only for dynamic heating or cooling
             ' calculations. Despite its name, senzaRisultatiUHOH is True when the table is
             ' printed.
-            If MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.Raffrescamento_Dinamico Or MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.Riscaldamento_Dinamico Then
+            If MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE Or MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H Then
                 senzaRisultatiUHOH = True
             End If
 
@@ -269,7 +269,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                 ' Statistiche mixes heating and cooling entries. Only Risc_Dinamico entries go
                 ' into the heating table, in list order.
-                If statisticaH.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Risc_Dinamico Then
+                If statisticaH.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.heating Then
                     If statisticaH.Avg = 0 Then
                         db_ef.Tables("tabellaPotenzameseH").Rows.Add(MonthName(statisticaH.Mese, False), statisticaH.Max.ToString("N1"), statisticaH.Min.ToString("N1"), statisticaH.Avg.ToString("N1"), "-", "-")
                     Else
@@ -300,7 +300,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                 ' This uses the same Risc_Dinamico filter as the heating power table, so both
                 ' tables have the same months in the same order.
-                If statisticaH.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Risc_Dinamico Then
+                If statisticaH.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.heating Then
                     db_ef.Tables("tabellaModuliPotenzaH").Rows.Add(MonthName(statisticaH.Mese, False), statisticaH.Hour_25.ToString("N1"), statisticaH.Hour_50.ToString("N1"), statisticaH.Hour_75.ToString("N1"), statisticaH.Hour_100.ToString("N1"))
                 End If
             Next
@@ -329,7 +329,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                 statisticaC = MotoreOrario.Statistiche(k)
 
                 ' Only Raff_Dinamico entries go into the cooling table.
-                If statisticaC.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Raff_Dinamico Then
+                If statisticaC.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.cooling Then
                     If statisticaC.Avg = 0 Then
                         db_ef.Tables("tabellaPotenzameseC").Rows.Add(MonthName(statisticaC.Mese, False), statisticaC.Max.ToString("N1"), statisticaC.Min.ToString("N1"), statisticaC.Avg.ToString("N1"), "-", "-")
                     Else
@@ -359,7 +359,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                 statisticaC = MotoreOrario.Statistiche(k)
 
                 ' This uses the same Raff_Dinamico filter as the cooling power table above.
-                If statisticaC.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Raff_Dinamico Then
+                If statisticaC.tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.cooling Then
                     db_ef.Tables("tabellaModuliPotenzaC").Rows.Add(MonthName(statisticaC.Mese, False), statisticaC.Hour_25.ToString("N1"), statisticaC.Hour_50.ToString("N1"), statisticaC.Hour_75.ToString("N1"), statisticaC.Hour_100.ToString("N1"))
                 End If
             Next

@@ -35,7 +35,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         NumPonti = prog.IstanzaProprieta.ContaPonti
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
-            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico Then
+            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     With prog.IstanzaProprieta.gb_Strutture(i)
                         Dim num As Integer = CInt(.id)
@@ -44,7 +44,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         ' Thermal bridges computed with the PROGETTAZIONE method print the
                         ' regional abacus instead of the full calculation.
-                        If p.MetodoCalcolo = Archivi.Elementi.PonteTermico.TIPO_CALCOLO.PROGETTAZIONE Then
+                        If p.MetodoCalcolo = Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC Then
                             p.StampaAbacoRegione()
                         Else
                             p.Stampa()
@@ -131,7 +131,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Then
-                If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Vetro Then
+                If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 
                     If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                         Dim p As New Archivi.Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, True, True, dir_temp)
@@ -182,7 +182,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         File.Delete(dir_temp & "\PavimentoSuTerreno_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
-            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PavimentoSuTerreno Then
+            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     Dim p As New Archivi.Elementi.PavimentoPerStampa(prog.SoloCERTIFICAZIONE, prog, CStr(prog.IstanzaProprieta.gb_Strutture(i).id), dir_temp)
                     p.Stampa()
@@ -242,10 +242,10 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             ' Opaque structures and wall groups go into the same annex, in gb_Strutture order.
-            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Or prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.GruppoPareti Then
+            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Or prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                 ' Glass-type opaque structures are left out here because allegatoVetri prints
                 ' them.
-                If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Vetro Then
+                If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
                     If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                         Dim p As New Archivi.Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, True, True, dir_temp)
 
@@ -325,13 +325,13 @@ Partial Public Class clProgettoDinamicoPerStampa
     ''' </summary>
     Private Function StringaTipoSimulazioneDinamica() As String
         Select Case MotoreOrario.TipoDiCalcolo
-            Case E_CALCOLO_ORARIO.CaricoImpiantoReale
+            Case E_CALCOLO_ORARIO.REALE
                 Return "il carico termico dell’edificio con impianto specifico, considerando edificio e impianto reali."
-            Case E_CALCOLO_ORARIO.FreeFloating
+            Case E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
                 Return "le temperature di involucro, in free floating, ovvero considerando impianti assenti."
-            Case E_CALCOLO_ORARIO.FabbisognoIdeale
+            Case E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
                 Return "il fabbisogno energetico di involuco, considerando un profilo d’uso ideale e potenza disponibile infinita."
-            Case E_CALCOLO_ORARIO.CaricoProfiloReale
+            Case E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
                 Return "il carico richiesto dall’involucro, considerando il profilo d’uso reale dell’edificio e la potenza disponibile infinita."
             Case Else
                 Return String.Empty

@@ -57,12 +57,12 @@ Partial Public Class clProgettoDinamicoPerStampa
 
             ' Records of any other type are ignored.
             Select Case objStat.tipo
-                Case clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.Ria
+                Case clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.radiante
                     ' The chart receives each tuple as Min, Max, Avg, in that order.
                     Temperature(key_rm).Add(New Tuple(Of Double, Double, Double)(objStat.Min, objStat.Max, objStat.Avg))
                 Case clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.aria
                     Temperature(key_a).Add(New Tuple(Of Double, Double, Double)(objStat.Min, objStat.Max, objStat.Avg))
-                Case clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.operativa
+                Case clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.operante
                     Temperature(key_operante).Add(New Tuple(Of Double, Double, Double)(objStat.Min, objStat.Max, objStat.Avg))
             End Select
 
@@ -195,7 +195,7 @@ Partial Public Class clProgettoDinamicoPerStampa
             nome_mese = MonthName(Me.MotoreOrario.Statistiche(indx).Mese, True)
             If Not mesi.Contains(nome_mese) Then mesi.Add(nome_mese)
             If RiscRaff Then
-                If Me.MotoreOrario.Statistiche(indx).tipo = clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.RISCALDAMENTO Then
+                If Me.MotoreOrario.Statistiche(indx).tipo = clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.heating Then
                     StatOre(key_H25).Add(Me.MotoreOrario.Statistiche(indx).Hour_25)
                     StatOre(key_H50).Add(Me.MotoreOrario.Statistiche(indx).Hour_50)
                     StatOre(key_H75).Add(Me.MotoreOrario.Statistiche(indx).Hour_75)
@@ -211,7 +211,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                 End If
 
             Else
-                If Me.MotoreOrario.Statistiche(indx).tipo = clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.RAFFRESCAMENTO Then
+                If Me.MotoreOrario.Statistiche(indx).tipo = clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.cooling Then
                     StatOre(key_C25).Add(Me.MotoreOrario.Statistiche(indx).Hour_25)
                     StatOre(key_C50).Add(Me.MotoreOrario.Statistiche(indx).Hour_50)
                     StatOre(key_C75).Add(Me.MotoreOrario.Statistiche(indx).Hour_75)

@@ -365,12 +365,12 @@ Public Class clRelazione_CarichiEstivi
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.PARETE_ESTERNA
                                     ' Verso is compared case-insensitively with the text form of
                                     ' versoEstEsterno.
-                                    If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.versoEstEsterno).ToLower Then
+                                    If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower Then
                                         condizione = True
                                     End If
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO, clProprietaProgetto.E_TIPO_STRUTTURA.SOFFITTO
                                     Select Case dispersione.Verso.ToLower
-                                        Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.versoEstEsterno).ToLower
+                                        Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower
                                             condizione = True
                                         Case Else
                                             If dispersione.Verso_SerraSolare OrElse dispersione.Verso_ZNR Then
@@ -402,12 +402,12 @@ Public Class clRelazione_CarichiEstivi
                                 Dim condizione As Boolean = False
                                 Select Case dispersione.tipoStrutt
                                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PARETE_ESTERNA
-                                        If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.versoEstEsterno).ToLower Then
+                                        If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower Then
                                             condizione = True
                                         End If
                                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO, clProprietaProgetto.E_TIPO_STRUTTURA.SOFFITTO
                                         Select Case dispersione.Verso.ToLower
-                                            Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.versoEstEsterno).ToLower
+                                            Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower
                                                 condizione = True
                                             Case Else
                                                 If dispersione.Verso_SerraSolare OrElse dispersione.Verso_ZNR Then
@@ -502,7 +502,7 @@ Public Class clRelazione_CarichiEstivi
                             Dim condizione As Boolean = False
                             Select Case dispersione.tipoStrutt
                                 Case clProprietaProgetto.E_TIPO_STRUTTURA.PARETE_ESTERNA
-                                    If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.versoEstEsterno).ToLower Then
+                                    If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower Then
                                         condizione = True
                                     End If
                             End Select
@@ -524,7 +524,7 @@ Public Class clRelazione_CarichiEstivi
                                 Dim condizione As Boolean = False
                                 Select Case dispersione.tipoStrutt
                                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PARETE_ESTERNA
-                                        If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.versoEstEsterno).ToLower Then
+                                        If dispersione.Verso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO).ToLower Then
                                             condizione = True
                                         End If
                                 End Select
@@ -874,11 +874,11 @@ Public Class clRelazione_CarichiEstivi
                     ' Only the three listed operating periods set this field; any other value
                     ' leaves the template text. h12_14 is printed as "12 ore".
                     Select Case progettoCorrente.CarichiEstivi_hFunz
-                        Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.h12_14
+                        Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._12
                             tf.Text = "12 ore"
-                        Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.h16
+                        Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._16
                             tf.Text = "16 ore"
-                        Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.h24
+                        Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._24
                             tf.Text = "24 ore"
                     End Select
                 Case "ZoneRiscaldate".ToUpper

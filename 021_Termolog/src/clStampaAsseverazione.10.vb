@@ -31,7 +31,7 @@ Partial Public Class clStampaAsseverazione
         clHelperDBSqlCE.ApriConnessione(cn, pNomeDB)
 
         Dim z As New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp)
-        z.RetrieveFromDB(cn, clCollezione_ZoneRiscaldate.E_FILTRO.INTERO_EDIFICIO, ClGlobal.edificio, , True)
+        z.RetrieveFromDB(cn, clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, , True)
 
         Dim Cert_dati_out As Archivi.Risultati.Stampa.clCertificazionePerStampa
         Dim input As ClGlobal.E_COSA_CALCOLO
@@ -67,8 +67,8 @@ Partial Public Class clStampaAsseverazione
         ScenStampa.AggiornaValutazioneDetrazioniDaAnteOperam(ClGlobal.Compenso)
         ' m holds the building-level ceilings for Trainanti2022. Its costs feed the envelope,
         ' plant and photovoltaic totals later on.
-        Dim m As MassimaleUI = ScenStampa.ValutazioneMassimaliSpesa(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Trainanti2022).MassimaliEdificio
-        verifiche_STRUTTURE = New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.ATTUALE, GUID_CertToLoad, ElencoStrutturePerVerifica.E_COSA_VERIFICO.TRASMISSIONE, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
+        Dim m As MassimaleUI = ScenStampa.ValutazioneMassimaliSpesa(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).MassimaliEdificio
+        verifiche_STRUTTURE = New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, GUID_CertToLoad, ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
         verifiche_STRUTTURE.PreparaPerVerifica()
 
         Dim wordDocument As New WordDocument
@@ -123,7 +123,7 @@ Partial Public Class clStampaAsseverazione
 
         ' This flag fills the Demolizione column. The same intervention type also widens the
         ' generator filter further down.
-        Dim tracciatoV2 As Boolean = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SERR_RISTRUTTURAZIONE
+        Dim tracciatoV2 As Boolean = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SERRAMENTI
         Dim ImpAnte As String
         ' The first unit decides the wording of the pre-work plant type, so at least one unit is
         ' expected.
@@ -176,7 +176,7 @@ Partial Public Class clStampaAsseverazione
         For k As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numStrutture
             Dim p_strt_proprieta As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.gb_Strutture.Item(k)
 
-            If (p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PLD) Then
+            If (p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA) Then
                 Dim strt As New Archivi.Elementi.Opaca
                 strt.RetrieveFromId(String.Empty, p_strt_proprieta.id, False, cn)
 
@@ -192,21 +192,21 @@ Partial Public Class clStampaAsseverazione
                 ' siTrasm.
                 If strt.StrutturaOggettoIntervento OrElse strt.siTrasm Then
                     Select Case p_strt_proprieta.TipoOpaca
-                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PARETI
+                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                             al.Add(strt)
-                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA, Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA_UTU0
+                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA, Archivi.clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                             ' Coverings toward an unheated zone go to separate lists. They are
                             ' printed in the ZNR groups.
-                            If p_strt_proprieta.versoEnum = Archivi.ClGlobal.E_VERSO.ZNR Then
+                            If p_strt_proprieta.versoEnum = Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                                 copertureZ.Add(strt)
                             Else
                                 copertura.Add(strt)
                             End If
                         ' Ground-contact floors are printed in the floor table here. Suspended
                         ' floors in terra are only passed to the per-unit printing.
-                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO_CONT
+                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                             controterra.Add(strt)
-                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO_SOSP
+                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
                             terra.Add(strt)
                     End Select
                 End If
@@ -218,8 +218,8 @@ Partial Public Class clStampaAsseverazione
                     Select Case p_strt_proprieta.TipoPrecalcolata
                         Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE
                             alTeta.Add(strt)
-                        Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA, Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA_TETTO
-                            If p_strt_proprieta.versoEnum = Archivi.ClGlobal.E_VERSO.ZNR Then
+                        Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA, Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
+                            If p_strt_proprieta.versoEnum = Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                                 copertureTetaZ.Add(strt)
                             Else
                                 copertureTeta.Add(strt)
@@ -544,7 +544,7 @@ finito:
                 ' not through cn. U values come from the floor itself and YIE is always "-".
                 For Each pav As Archivi.Elementi.Pavimento In coll_pavimenti
                     Dim C As New Archivi.Elementi.Opaca
-                    If pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.SOSPESO OrElse pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.CANTINA_RISCALDATA Then
+                    If pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_SU_SPAZIO_AREATO_INTERCAPEDINE OrElse pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_RISCALDATO Then
                         C.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), pav.SolettaSospesa)
                     Else
                         C.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), pav.PavimentoControterra)
@@ -609,7 +609,7 @@ finito:
             nestedGroupNames.Add(NestedGroupName)
             ' The total envelope cost comes from the Trainanti2022 building ceilings. DeltaEP is
             ' left empty.
-            ds.Tables(nofinale).Rows.Add(m.Interventi(TipoInterventoMassimale.OnereComplessivo_Trasmissione).CostoComplessivo.ToString("N2"), "")
+            ds.Tables(nofinale).Rows.Add(m.Interventi(TipoInterventoMassimale.Strutture).CostoComplessivo.ToString("N2"), "")
             wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
         Else
             ' Only the outer envelope group is merged, with no row, so the whole envelope section
@@ -645,7 +645,7 @@ finito:
             ' is added. Exit For prevents duplicates.
             cal.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, cn)
             For i As Integer = 0 To cal.generatori_XML.Count - 1
-                If cal.generatori_XML(i).OggettoIntervento OrElse ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.INSTALL_GEN_INTEGRATIVI_RESIDENZIALE_SEM Then
+                If cal.generatori_XML(i).OggettoIntervento OrElse ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto Then
                     alCompleto.Add(cal)
                     Exit For
                 End If
@@ -676,11 +676,11 @@ finito:
                     ' Unless the intervention is SERR_RISTRUTTURAZIONE, only generators marked as
                     ' the object of the work are listed. This filter is repeated in the next loop
                     ' and both must stay in sync.
-                    If ClGlobal.prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SERR_RISTRUTTURAZIONE AndAlso Not alCompleto.Item(i).generatori_XML.Item(j).OggettoIntervento Then
+                    If ClGlobal.prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SERRAMENTI AndAlso Not alCompleto.Item(i).generatori_XML.Item(j).OggettoIntervento Then
                         Continue For
                     End If
                     Select Case alCompleto.Item(i).generatori_XML.Item(j).categoria
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pDCgas
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             ' A heat pump serving hot water that replaced an electric boiler or a
                             ' gas/oil water heater goes to the PDCACS table. The comparison is on
                             ' the lowercased text. The same pump can also reach the PDC table
@@ -717,11 +717,11 @@ finito:
                 CaldOK = False
                 PDCok = False
                 For j As Integer = 0 To alCompleto.Item(i).generatori_XML.Count - 1
-                    If ClGlobal.prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SERR_RISTRUTTURAZIONE AndAlso Not alCompleto.Item(i).generatori_XML.Item(j).OggettoIntervento Then
+                    If ClGlobal.prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SERRAMENTI AndAlso Not alCompleto.Item(i).generatori_XML.Item(j).OggettoIntervento Then
                         Continue For
                     End If
                     Select Case alCompleto.Item(i).generatori_XML.Item(j).categoria
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_C
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             Dim g As Archivi.clGeneratore_Gas_CombustibileFossile = alCompleto.Item(i).generatori_XML.Item(j)
                             ' Boilers not flagged as condensing are skipped and appear in no
                             ' table.
@@ -737,7 +737,7 @@ finito:
                                 PDCok = True
                                 ibrido.genPDC = g
                             End If
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pDCgas
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             'pdcGas
                             Dim g As Archivi.clPompaDiCalore = alCompleto.Item(i).generatori_XML.Item(j)
                             If g.Serve_H Then
@@ -748,10 +748,10 @@ finito:
                         Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.teleriscaldamento
                             Dim g As Archivi.clTeleriscaldamento = alCompleto.Item(i).generatori_XML.Item(j)
                             tmpTele.Add(g)
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.stufa_biomassa
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             Dim g As Archivi.clGeneratore_Biomassa = alCompleto.Item(i).generatori_XML.Item(j)
                             tmpbio.Add(g)
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MICROCOGENERATORE
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                             Dim g As Archivi.clCogeneratori = alCompleto.Item(i).generatori_XML.Item(j)
                             tmpcogen.Add(g)
                     End Select
@@ -1318,7 +1318,7 @@ finito:
             nestedGroupNames.Add(NestedGroupName)
             ' CostoTot is the sum of the air and water heat-pump cost items from the building
             ' ceilings. The other columns are left empty.
-            ds.Tables("CancellaImpiantoTrainante").Rows.Add("", "", (m.Interventi(TipoInterventoMassimale.OnereComplessivo_Pompa_di_Calore).CostoComplessivo + m.Interventi(TipoInterventoMassimale.OnereComplessivo_Pompa_di_CaloreAcqua).CostoComplessivo).ToString("N2"), "")
+            ds.Tables("CancellaImpiantoTrainante").Rows.Add("", "", (m.Interventi(TipoInterventoMassimale.Generatore).CostoComplessivo + m.Interventi(TipoInterventoMassimale.SolareTermico).CostoComplessivo).ToString("N2"), "")
             wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
 
         Else
@@ -1342,7 +1342,7 @@ finito:
         ' The building-level section for photovoltaic, charging points and bollards is kept when
         ' any of the three is present. Each subgroup below then gets a row only if its own measure
         ' is present, and an empty subgroup is removed.
-        If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Fotovoltaico) OrElse m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Colonnina_Elettrica) OrElse m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Pali_Bollard) Then
+        If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Fotovoltaico) OrElse m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) OrElse m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Barriere) Then
             ds = New System.Data.DataSet()
             ds.Tables.Add("CancellaFotovoltaico")
             ds.Tables("CancellaFotovoltaico").Columns.Add("PotenzaPicco", GetType(System.String))
@@ -1354,7 +1354,7 @@ finito:
             nestedGroupNames.Add(NestedGroupName)
 
 
-            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Fotovoltaico) Then
+            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Fotovoltaico) Then
 
                 Dim fv As Archivi.cl_CollezioneSolareFotovoltaico = ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
                 Dim Pnom As Double = 0
@@ -1376,7 +1376,7 @@ finito:
                     fotov = Nothing
                 Next i
 
-                ds.Tables("CancellaFotovoltaico").Rows.Add(Pnom.ToString("N2"), m.Interventi(TipoInterventoMassimale.OnereComplessivo_Fotovoltaico).CostoComplessivo.ToString("N2"), Cap.ToString("N2"), m.Interventi(TipoInterventoMassimale.OnereComplessivo_Accumulo_Elettrico).CostoComplessivo.ToString("N2"))
+                ds.Tables("CancellaFotovoltaico").Rows.Add(Pnom.ToString("N2"), m.Interventi(TipoInterventoMassimale.Fotovoltaico).CostoComplessivo.ToString("N2"), Cap.ToString("N2"), m.Interventi(TipoInterventoMassimale.Batterie).CostoComplessivo.ToString("N2"))
             End If
             ' When photovoltaic is absent this group is merged with no row, so its region is
             ' removed while the charging-point groups are still processed.
@@ -1389,13 +1389,13 @@ finito:
             nestedGroupNames.Clear()
             NestedGroupName = New System.Collections.DictionaryEntry("CancellaColonnine2020", String.Empty)
             nestedGroupNames.Add(NestedGroupName)
-            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Colonnina_Elettrica) Then
+            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) Then
                 ' The charging-point cost goes to the 2020 table when DataDIA is before 31 Dec
                 ' 2020 and to the later table when after. The literal is month/day in VB
                 ' regardless of culture. A DataDIA of exactly midnight on that day fills neither,
                 ' and both regions are removed.
                 If ClGlobal.prog.DataDIA < #12/31/2020# Then
-                    ds.Tables("CancellaColonnine2020").Rows.Add("", m.Interventi(TipoInterventoMassimale.OnereComplessivo_Colonnina_Elettrica).CostoComplessivo.ToString("N2"))
+                    ds.Tables("CancellaColonnine2020").Rows.Add("", m.Interventi(TipoInterventoMassimale.Colonnine).CostoComplessivo.ToString("N2"))
                 End If
             End If
             wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
@@ -1406,9 +1406,9 @@ finito:
             nestedGroupNames.Clear()
             NestedGroupName = New System.Collections.DictionaryEntry("CancellaColonnine", String.Empty)
             nestedGroupNames.Add(NestedGroupName)
-            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Colonnina_Elettrica) Then
+            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) Then
                 If ClGlobal.prog.DataDIA > #12/31/2020# Then
-                    ds.Tables("CancellaColonnine").Rows.Add("", m.Interventi(TipoInterventoMassimale.OnereComplessivo_Colonnina_Elettrica).CostoComplessivo.ToString("N2"))
+                    ds.Tables("CancellaColonnine").Rows.Add("", m.Interventi(TipoInterventoMassimale.Colonnine).CostoComplessivo.ToString("N2"))
                 End If
             End If
             wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
@@ -1420,8 +1420,8 @@ finito:
             nestedGroupNames.Clear()
             NestedGroupName = New System.Collections.DictionaryEntry("CancellaBarriere", String.Empty)
             nestedGroupNames.Add(NestedGroupName)
-            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.OnereComplessivo_Colonnina_Elettrica) Then
-                ds.Tables("CancellaBarriere").Rows.Add(m.Interventi(TipoInterventoMassimale.OnereComplessivo_Pali_Bollard).CostoComplessivo.ToString("N2"))
+            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) Then
+                ds.Tables("CancellaBarriere").Rows.Add(m.Interventi(TipoInterventoMassimale.Barriere).CostoComplessivo.ToString("N2"))
             End If
             wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
 

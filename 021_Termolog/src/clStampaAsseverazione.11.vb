@@ -206,7 +206,7 @@ Partial Public Class clStampaAsseverazione
         ' dammiSuperficie gives the wall's area within this unit. Zero or less means the wall does
         ' not bound the unit, so it is left out.
         For Each item As Archivi.Elementi.Opaca In listaPareti
-            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO_VERTICALE, zoneriscaldate, ui.GUID)
+            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, zoneriscaldate, ui.GUID)
             If superf <= 0 Then Continue For
 
             Dim parentListCandidateStructure = New structSostituzione
@@ -240,7 +240,7 @@ Partial Public Class clStampaAsseverazione
 
         'caso copreture
         For Each item As Archivi.Elementi.Opaca In listaCopertureSoffitti
-            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO_VERTICALE, zoneriscaldate, ui.GUID)
+            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, zoneriscaldate, ui.GUID)
             If superf <= 0 Then Continue For
 
             Dim parentListCandidateStructure = New structSostituzione
@@ -267,7 +267,7 @@ Partial Public Class clStampaAsseverazione
 
         'caso pavimenti
         For Each item As Archivi.Elementi.Opaca In listaPavimenti
-            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO_VERTICALE, zoneriscaldate, ui.GUID)
+            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, zoneriscaldate, ui.GUID)
             If superf <= 0 Then Continue For
 
             Dim parentListCandidateStructure = New structSostituzione
@@ -294,7 +294,7 @@ Partial Public Class clStampaAsseverazione
         'caso terreno
         For Each item As Archivi.Elementi.Pavimento In listaTerreno
             ' Ground floors use the TERRENO area, take Ub as the U after, and have no phase shift.
-            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TERRENO, zoneriscaldate, ui.GUID)
+            Dim superf = dammiSuperficie(item.Id, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, zoneriscaldate, ui.GUID)
             If superf <= 0 Then Continue For
 
             Dim parentListCandidateStructure = New structSostituzione
@@ -309,8 +309,8 @@ Partial Public Class clStampaAsseverazione
             ' The insulation text comes from a construction looked up by description in the
             ' current project database. SolettaSospesa is used for slab on ground or an
             ' unventilated crawl space; PavimentoControterra for every other floor type.
-            If item.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PavimentazioneSuTerreno OrElse
-               item.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.VespaioNonAerato Then
+            If item.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_SU_SPAZIO_AREATO_INTERCAPEDINE OrElse
+               item.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_RISCALDATO Then
                 chiusura.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), item.SolettaSospesa, False, Nothing)
             Else
                 chiusura.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), item.PavimentoControterra, False, Nothing)
@@ -495,7 +495,7 @@ Partial Public Class clStampaAsseverazione
 
             ' If massimale is Nothing or lacks this intervention, the read fails and is skipped,
             ' and the row carries the initial 0 formatted with N2.
-            CostoComplessivoCI = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Isolamento).CostoComplessivo
+            CostoComplessivoCI = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Strutture).CostoComplessivo
             ds.Tables("CancellaOpacheTrainate").Rows.Add(CostoComplessivoCI.ToString("N2"))
 
             doc.MailMerge.ExecuteNestedGroup(ds, nestedGroup1)
@@ -563,7 +563,7 @@ Partial Public Class clStampaAsseverazione
             Dim parentStr = New structSostituzione
             ' Doors are tagged OPACO_VERTICALE so the window table can tell them from windows and
             ' look them up in listaPorte.
-            parentStr.tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO_VERTICALE
+            parentStr.tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
             parentStr.sost = New Archivi.Certificazione.Sostituzione
             parentStr.sost.IdDopo = item.Id
             parentStr.sost.Uprima = item.UPrima
@@ -619,12 +619,12 @@ Partial Public Class clStampaAsseverazione
                     ' listed leaves tipoTelaio empty.
                     If itemfin.primoTelaio.UNI_10077 Then
                         Select Case itemfin.primoTelaio.indexMateriale
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                                 tipoTelaio = "PVC"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_CASSONETTO_AVVOLGIBILE
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                                 tipoTelaio = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO,
-                                 Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO_CASSONETTO_AVVOLGIBILE
+                                 Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_LEGNO
                                 tipoTelaio = "Legno"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_TAGLIO_TERMICO
                                 Select Case itemfin.primoTelaio.indexTipo
@@ -637,13 +637,13 @@ Partial Public Class clStampaAsseverazione
                         End Select
                     Else
                         Select Case itemfin.primoTelaio.indexMateriale
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                                 tipoTelaio = "PVC"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_CASSONETTO_AVVOLGIBILE
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.POLIURETANO
                                 tipoTelaio = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO
                                 tipoTelaio = "Legno"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.LEGNO_CASSONETTO_AVVOLGIBILE
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_LEGNO
                                 Select Case itemfin.primoTelaio.indexTipo
                                     Case 0
                                         tipoTelaio = "Metallo, taglio termico"
@@ -657,18 +657,18 @@ Partial Public Class clStampaAsseverazione
                     ' Both double and triple low-emissivity glazing print as "A bassa emissione".
                     ' A glass type not listed leaves the cell empty.
                     Select Case itemfin.primoCoeffTrasmSolare.indexTipoVetro
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.SINGOLO
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                             tipoVetro = "Singolo"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_NORMALE
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
                             tipoVetro = "Doppio"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_BASSA_EMISSIVITA
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_CON_RIVESTIMENTO_BASSO_EMISSIVO
                             tipoVetro = "A bassa emissione"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_NORMALE
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                             tipoVetro = "Triplo"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_BASSA_EMISSIVITA
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO
                             tipoVetro = "A bassa emissione"
 
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_SINGOLO
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIA_FINESTRA
                             tipoVetro = "Doppio"
 
                     End Select
@@ -688,7 +688,7 @@ Partial Public Class clStampaAsseverazione
                                                                itemfin.Nome})
                 End If
 
-                If itemStr.tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO_VERTICALE Then
+                If itemStr.tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                     Dim itemport As Archivi.Elementi.Opaca = listaPorte.Find(itemStr.sost.IdDopo)
 
                     ' For doors, the glass columns read "Nessuno", the closure reads NO, and the
@@ -716,7 +716,7 @@ Partial Public Class clStampaAsseverazione
             nestedGroup1.Add(entry)
             Dim CostoComplessivoSERR As Single = 0
 
-            CostoComplessivoSERR = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.InfissiVetri).CostoComplessivo
+            CostoComplessivoSERR = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Serramenti).CostoComplessivo
             ' RisparmioSerraUI is left empty.
             ds.Tables("CancellaSerramenti").Rows.Add(New String() {CostoComplessivoSERR.ToString("N2"), ""})
 
@@ -860,7 +860,7 @@ Partial Public Class clStampaAsseverazione
             nestedGroup1.Add(entry)
             Dim CostoComplessivoSCHE As Single = 0
 
-            CostoComplessivoSCHE = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Solari).CostoComplessivo
+            CostoComplessivoSCHE = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Schermature).CostoComplessivo
             ds.Tables("CancellaSchermature").Rows.Add(New String() {CostoComplessivoSCHE.ToString("N2"), ""})
             doc.MailMerge.ExecuteNestedGroup(ds, nestedGroup1)
         Else
@@ -944,10 +944,10 @@ Partial Public Class clStampaAsseverazione
             For igen As Integer = 0 To lstCentraliNew(icentr).generatori_XML.Count - 1
                 ' Unless the project type is FONTI_RINNOVABILI, only generators flagged
                 ' OggettoIntervento are taken.
-                If Archivi.ClGlobal.prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.FONTI_RINNOVABILI AndAlso
+                If Archivi.ClGlobal.prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi AndAlso
                         Not lstCentraliNew(icentr).generatori_XML.Item(igen).OggettoIntervento Then Continue For
                 Select Case lstCentraliNew(icentr).generatori_XML.Item(igen).categoria
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TRADIEVLARIX
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_TRADIEVLARIX
                         Dim generatore = DirectCast(lstCentraliNew(icentr).generatori_XML.Item(igen), Archivi.clGeneratore_Gas_CombustibileFossile)
                         ' Condensing boilers and warm-air boilers go to separate tables; other
                         ' traditional boilers are not printed.
@@ -969,7 +969,7 @@ Partial Public Class clStampaAsseverazione
                             genPdcTrainatohybrida = True
                             ibrido.genPDC = generatore
                         End If
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_E_GAS
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                         Dim generatore = DirectCast(lstCentraliNew(icentr).generatori_XML.Item(igen), Archivi.clPompaDiCalore)
                         If generatore.Serve_H Then
                             listaGENERATOREpdcTrainateGAS.Add(generatore)
@@ -980,10 +980,10 @@ Partial Public Class clStampaAsseverazione
                         Dim generatore = DirectCast(lstCentraliNew(icentr).generatori_XML.Item(igen), Archivi.clTeleriscaldamento)
                         listaGENERATOREtelerisc.Add(generatore)
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         Dim generatore = DirectCast(lstCentraliNew(icentr).generatori_XML.Item(igen), Archivi.clGeneratore_Biomassa)
                         listaGENERATOREbio.Add(generatore)
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         Dim generatore = DirectCast(lstCentraliNew(icentr).generatori_XML.Item(igen), Archivi.clCogeneratori)
                         listaGENERATOREcogen.Add(generatore)
                 End Select
@@ -1393,7 +1393,7 @@ Partial Public Class clStampaAsseverazione
             nestedGroup1.Add(entry)
             Dim CostoComplessivoIMPI As Single = 0
 
-            CostoComplessivoIMPI = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Caldaie).CostoComplessivo
+            CostoComplessivoIMPI = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Generatore).CostoComplessivo
             ds.Tables("ImpiantiTrainati").Rows.Add(New String() {CostoComplessivoIMPI.ToString("N2"), ""})
 
             doc.MailMerge.ExecuteNestedGroup(ds, nestedGroup1)
@@ -1694,7 +1694,7 @@ Partial Public Class clStampaAsseverazione
             nestedGroup1.Add(entry)
             Dim CostoComplessivoSOLARE As Single = 0
 
-            CostoComplessivoSOLARE = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Sh).CostoComplessivo
+            CostoComplessivoSOLARE = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.SolareTermico).CostoComplessivo
             ds.Tables("CancellaSolaretrainato").Rows.Add(New String() {CostoComplessivoSOLARE.ToString("N2"), ""})
             doc.MailMerge.ExecuteNestedGroup(ds, nestedGroup1)
         Else
@@ -1736,7 +1736,7 @@ Partial Public Class clStampaAsseverazione
 
             ' A row needs PV in the project, a system serving this unit, and a PV entry in the
             ' unit's caps regardless of cost.
-            If ServeSoloUIUi AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Phv) Then
+            If ServeSoloUIUi AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico) Then
                 Dim listaId As New List(Of String)
                 Dim PotenzaPicco As Double = 0
                 Dim CapacitaTOT As Double = 0
@@ -1783,8 +1783,8 @@ Partial Public Class clStampaAsseverazione
                 Dim CostoComplessivoFOTOVOLTA As Single = 0
                 Dim CostoComplessivoFOTOVOLTAAccumulo As Single = 0
 
-                CostoComplessivoFOTOVOLTA = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Phv).CostoComplessivo
-                CostoComplessivoFOTOVOLTAAccumulo = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Phv_solo_Accumulo).CostoComplessivo
+                CostoComplessivoFOTOVOLTA = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico).CostoComplessivo
+                CostoComplessivoFOTOVOLTAAccumulo = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Batterie).CostoComplessivo
 
                 ' Storage capacity is averaged over the distinct units served: 10 over 2 units
                 ' gives 5. With no units the division gives NaN or Infinity, which is reset to 0.
@@ -1826,11 +1826,11 @@ Partial Public Class clStampaAsseverazione
         entry = New DictionaryEntry("CancellaBarriere", String.Empty)
         nestedGroup1.Add(entry)
         ' The barrier works row follows the same rule as the charging points.
-        If Archivi.ClGlobal.prog.InterventiProgetto.BarriereArchitettoniche AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BarrieraArchitettonichee) Then
+        If Archivi.ClGlobal.prog.InterventiProgetto.BarriereArchitettoniche AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Barriere) Then
 
             Dim CostoComplessivobarriera As Single = 0
 
-            CostoComplessivobarriera = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BarrieraArchitettonichee).CostoComplessivo
+            CostoComplessivobarriera = massimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Barriere).CostoComplessivo
             ds.Tables("CancellaBarriere").Rows.Add(New String() {CostoComplessivobarriera.ToString("N2")})
         End If
 

@@ -96,7 +96,7 @@ Partial Public Class clStampaAsseverazione
 		Dim cn As System.Data.SqlServerCe.SqlCeConnection = Nothing
 		Archivi.clHelperDBSqlCE.ApriConnessione(cn, pNomeDB, False)
 		Dim collZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-		collZoneRiscaldate.RetrieveFromDB(cn, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.CATEGORIA, ClGlobal.edificio, "", True, True, False)
+		collZoneRiscaldate.RetrieveFromDB(cn, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, True, False)
 		Archivi.clHelperDBSqlCE.ChiudiDB(cn)
 		cn = Nothing
 		' The certificate section is added last, so the joined order is building, dwellings,

@@ -17,7 +17,7 @@ Partial Public Class clStampaAsseverazione
         On Error Resume Next
 
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Progetto_Esistente Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
             Return StampaPortaleEneaDaProgettoEsistente(pScenarioSelezionatoDallUtente, status)
         End If
 
@@ -69,7 +69,7 @@ Partial Public Class clStampaAsseverazione
 
         Dim istDet As Termolog.BonusFiscali.clIstanzaDetrazioni = Nothing
         If istDet Is Nothing Then
-            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Progetto_Esistente OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Scenario_Base Then
+            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.PROGETTO OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus Then
                 ' Existing-project and base scenarios read the instance stored under their own
                 ' GUID. Every other scenario reads the one stored under the empty key.
                 istDet = BonusFiscali.clIstanzaDetrazioni.DeSerialize(pScenarioSelezionatoDallUtente.GUID)
@@ -162,9 +162,9 @@ Partial Public Class clStampaAsseverazione
         Dim centralizzato = False
         Dim demolizione = False
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Progetto_Esistente Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
             For i As Integer = 0 To pScenarioSelezionatoDallUtente.Sostituzioni.Count - 1
-                If pScenarioSelezionatoDallUtente.Sostituzioni(i).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Impianto_Riscaldamento_Centralizzato Then
+                If pScenarioSelezionatoDallUtente.Sostituzioni(i).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE Then
                     ' Case-insensitive substring tests on the description after replacement; both
                     ' flags can become true from the same entry.
                     If pScenarioSelezionatoDallUtente.Sostituzioni(i).DescDopo.ToLower.Contains("centralizzato") Then centralizzato = True
@@ -224,7 +224,7 @@ Partial Public Class clStampaAsseverazione
         If pScenarioSelezionatoDallUtente.ValutazioneDetrazioni.DatiInput.InterventoSuGeneratoreTrainante Then detL2 = True
 
         'massimale
-        Dim Massimali As Certificazione.MassimaleUI = pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Riqualificazione_Detrazioni).MassimaliEdificio
+        Dim Massimali As Certificazione.MassimaleUI = pScenarioSelezionatoDallUtente.ValutazioneMassimaliSpesa(Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).MassimaliEdificio
 
         ' With As New on a list of names, each variable gets its own list instance.
         Dim lista1S, lista1COP, listapavSOTT, listaNegainferiore, listaPavExtra As New List(Of Certificazione.Sostituzione)
@@ -236,16 +236,16 @@ Partial Public Class clStampaAsseverazione
             ' This admits only heat-loss structures of type Parete, Tetto_Non_Pertinenziale,
             ' Tetto_Pertinenziale, Pavimento or Piano_Interrato. Any other structure type is
             ' ignored here and never reaches the envelope tables.
-            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Struttura_Riscalsamento AndAlso (Not (sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete AndAlso sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto_Non_Pertinenziale AndAlso sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto_Pertinenziale AndAlso sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento) OrElse sostInc.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Piano_Interrato) Then
+            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso (Not (sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE AndAlso sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA AndAlso sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO AndAlso sostInc.TipoStruttura <> Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO) OrElse sostInc.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO) Then
 
                 Select Case sostInc.TipoStruttura
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                         lista1S.Add(sostInc)
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto_Non_Pertinenziale, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto_Pertinenziale
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                         lista1COP.Add(sostInc)
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                         listapavSOTT.Add(sostInc)
-                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Piano_Interrato
+                    Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                         listaPavExtra.Add(sostInc)
                 End Select
                 dammiRisparmio(pScenarioSelezionatoDallUtente, sostInc, listabonus, risparmiotot)
@@ -256,7 +256,7 @@ Partial Public Class clStampaAsseverazione
         For Each sostInc As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
             ' Transparent closures typed as non-pertinent roofs are printed in the copertureZNR
             ' table, separate from opaque roofs.
-            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Chiusura_Trasparente AndAlso sostInc.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Tetto_Non_Pertinenziale Then
+            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso sostInc.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA Then
                 listaNegainferiore.Add(sostInc)
                 dammiRisparmio(pScenarioSelezionatoDallUtente, sostInc, listabonus, risparmiotot)
             End If
@@ -520,7 +520,7 @@ Partial Public Class clStampaAsseverazione
 
                     ' Generic and suspended floors use the suspended-slab description. Every other
                     ' floor type uses the on-ground floor description.
-                    If pav.Tipo = Pavimento.E_TIPO_PAVI.Generico OrElse pav.Tipo = Pavimento.E_TIPO_PAVI.Sospeso Then
+                    If pav.Tipo = Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_RISCALDATO OrElse pav.Tipo = Pavimento.E_TIPO_PAVI.PAVIMENTO_SU_SPAZIO_AREATO_INTERCAPEDINE Then
                         opaca.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), pav.SolettaSospesa, False, Nothing)
                     Else
                         opaca.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), pav.PavimentoControterra, False, Nothing)
@@ -563,7 +563,7 @@ Partial Public Class clStampaAsseverazione
 
             ' Envelope cost is the combined cost of the Prestazione_Involucro ceiling, not a sum
             ' of the listed structures.
-            spesaSost = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Prestazione_Involucro).CostoComplessivo
+            spesaSost = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Strutture).CostoComplessivo
 
             dt.Tables("CancellaOpache").Rows.Add(New Object() {spesaSost.ToString("N2"), risparmiotot.ToString("N2")})
             wordDoc.MailMerge.ExecuteNestedGroup(dt, nomegroup)
@@ -590,7 +590,7 @@ Partial Public Class clStampaAsseverazione
 
         listabonus.Clear()
         For Each sostInc As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
+            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                 listaCaldaia.Add(sostInc)
                 dammiRisparmio(pScenarioSelezionatoDallUtente, sostInc, listabonus, risparmioImpianto)
             End If
@@ -647,7 +647,7 @@ Partial Public Class clStampaAsseverazione
                         _Vecchia_scaldapot_max += listaGen(i).generatori_XML(j).Pn(False, False)
 
                         Select Case listaGen(i).generatori_XML(j).categoria
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_GAS
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
 
                                 ' Cast to the gas/fossil class. The category GAS is taken as
                                 ' guaranteeing this type.
@@ -702,22 +702,22 @@ Partial Public Class clStampaAsseverazione
 
                                 End If
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 strimpiantoesistenteintero_pdc = True
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
                                 strimpiantoesistenteintero_teleris = True
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 strimpiantoesistenteintero_biomassa = True
                             ' Cogeneration, electric, other and hybrid generators set no flag. If
                             ' the old plant has only these, Ncaseent stays 0 and the label becomes
                             ' "Altro".
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogenerazione
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_EE
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Altro
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Ibrido
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA
 
                         End Select
                     End If
@@ -815,7 +815,7 @@ Partial Public Class clStampaAsseverazione
             Dim cpaSost As New structPDCSA
 
             For Each sostInc As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
+                If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
 
                     ' Fresh values for each substitution, so data from a previous generator does
                     ' not carry over.
@@ -829,7 +829,7 @@ Partial Public Class clStampaAsseverazione
                             For j As Integer = 0 To listaGen(i).generatori_XML.Count - 1
                                 Select Case listaGen(i).generatori_XML(j).categoria
 
-                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_EE
+                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
 
                                         Dim genel As Archivi.clGeneratore_EnergiaElettrica = listaGen(i).generatori_XML(j)
 
@@ -841,7 +841,7 @@ Partial Public Class clStampaAsseverazione
                                             cpaSost.pnSost = genel.Pn(False, False)
                                         End If
 
-                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_GAS
+                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                         Dim genegas As Archivi.clGeneratore_Gas_CombustibileFossile = listaGen(i).generatori_XML(j)
 
                                         ' A gas generator qualifies only when its central has
@@ -873,7 +873,7 @@ Partial Public Class clStampaAsseverazione
                                         ' Every heat pump or air generator of the matching new
                                         ' central adds one row, all with the same replaced type
                                         ' and power.
-                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
+                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                             Dim pdc As Archivi.clPompaDiCalore = listanuovagen(i).generatori_XML(j)
 
                                             cpaSost.pnPDC = pdc.Pn(False, False)
@@ -893,7 +893,7 @@ Partial Public Class clStampaAsseverazione
 
                                             listacomb.Add(cpaSost)
 
-                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_GAS
+                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                     End Select
 
                                 Next
@@ -913,7 +913,7 @@ Partial Public Class clStampaAsseverazione
 
                 For j As Integer = 0 To listanuovagen(i).generatori_XML.Count - 1
                     Select Case listanuovagen(i).generatori_XML(j).categoria
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_GAS
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             Dim genegas As Archivi.clGeneratore_Gas_CombustibileFossile = listanuovagen(i).generatori_XML(j)
                             If genegas.EunGeneratoreACondensazione Then
                                 listacondens.Add(genegas)
@@ -934,7 +934,7 @@ Partial Public Class clStampaAsseverazione
                                 ibridoap.genPDC = gen
                             End If
 
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             Dim genAria As Archivi.clPompaDiCalore = listanuovagen(i).generatori_XML(j)
                             If genAria.Serve_H Then
                                 ' Air generators serving heating go to the PDCGAS table; heat
@@ -949,7 +949,7 @@ Partial Public Class clStampaAsseverazione
                             Dim genAllaccio As Archivi.clTeleriscaldamento = listanuovagen(i).generatori_XML(j)
                             listateleris.Add(genAllaccio)
 
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             Dim genMulti As Archivi.clGeneratore_Biomassa = listanuovagen(i).generatori_XML(j)
                             listacaldaiabiomassa.Add(genMulti)
 
@@ -975,7 +975,7 @@ Partial Public Class clStampaAsseverazione
             Next
 
             For Each sostInc As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_Integrazione_ACS AndAlso sostInc.isSolareTermico Then
+                If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO AndAlso sostInc.isSolareTermico Then
                     ' Solar thermal entries without a GUID are skipped. A GUID with no matching
                     ' system adds nothing.
                     If sostInc.GUIDSolareTermico <> "" Then
@@ -1598,9 +1598,9 @@ Partial Public Class clStampaAsseverazione
 
             ' Plant cost is the generator-replacement ceiling plus the thermostatic valves when
             ' that intervention is present. Example: 12,000 + 1,500 prints 13,500.00.
-            spesaSost = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Sostituzione_Generatore).CostoComplessivo
-            If Massimali.InterventoPresenteIgnoraCosto(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Sostituzione_Valvole_Termostatiche) Then
-                spesaSost += Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Sostituzione_Valvole_Termostatiche).CostoComplessivo
+            spesaSost = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Generatore).CostoComplessivo
+            If Massimali.InterventoPresenteIgnoraCosto(Certificazione.MassimaleIntervento.TipoInterventoMassimale.BACS) Then
+                spesaSost += Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.BACS).CostoComplessivo
             End If
 
             ' The totals printed here were computed before the detL2 test, over every generator
@@ -1631,7 +1631,7 @@ Partial Public Class clStampaAsseverazione
         Dim listaFV As New List(Of Archivi.cl_SolareFotovoltaico)
 
         For Each sostInc As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_Integrazione_ACS AndAlso sostInc.isSolareFotovoltaico Then
+            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO AndAlso sostInc.isSolareFotovoltaico Then
                 If sostInc.GUIDSolareFoto <> "" Then
                     For i As Integer = 0 To Archivi.ClGlobal.edificio.SolariFotovoltaici.Count - 1
                         If Archivi.ClGlobal.edificio.SolariFotovoltaici(i).GUID = sostInc.GUIDSolareFoto Then
@@ -1662,9 +1662,9 @@ Partial Public Class clStampaAsseverazione
         For Each sostInc As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
             ' Charging points are printed only when the intervention is present among the
             ' ceilings. Count and cost come from the last matching entry.
-            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Altri_Dispositivi AndAlso Massimali.InterventoPresenteIgnoraCosto(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Predisposizione_Colonnine_Elettriche_Veicoli_Elettrici) Then
+            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA AndAlso Massimali.InterventoPresenteIgnoraCosto(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine) Then
                 cancellaColonnine2020 = sostInc.NumeroColonnine.ToString
-                Dim massimaleColonninePresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Predisposizione_Colonnine_Elettriche_Veicoli_Elettrici)
+                Dim massimaleColonninePresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine)
                 ' A numeric cost assigned to a String, so it uses default conversion, not N2.
                 cancellaColonnine = massimaleColonninePresent.CostoComplessivo
                 ' Permits dated before 31/12/2020 go to the "2020" charging-point group and all
@@ -1673,9 +1673,9 @@ Partial Public Class clStampaAsseverazione
                 If TERMOLOG.Archivi.ClGlobal.prog.DataDIA < New Date(2020, 12, 31) Then isCostoAggiuntivoColonnineA = True Else isCostoAggiuntivoColonnineN = True
             End If
             ' Architectural-barrier work sets isColonnine and supplies the SpesaBarriere value.
-            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Barriere_Architettoniche Then
+            If sostInc.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE Then
                 isColonnine = True
-                Dim massimaleColonninePresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Barriere_Architettoniche)
+                Dim massimaleColonninePresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Barriere)
                 cancellaBarriere = massimaleColonninePresent.CostoComplessivo
             End If
         Next
@@ -1714,9 +1714,9 @@ Partial Public Class clStampaAsseverazione
                 Next
 
                 ' The photovoltaic spend shown is the Energia_Elettrica ceiling's combined cost.
-                Dim ColonninePresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Energia_Elettrica)
+                Dim ColonninePresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine)
 
-                Dim AccumuloPresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Accumulo)
+                Dim AccumuloPresent As Certificazione.MassimaleIntervento = Massimali.Interventi(Certificazione.MassimaleIntervento.TipoInterventoMassimale.Batterie)
                 ' Per-unit storage is the total of the selected systems divided by the number of
                 ' units served by the first system only. Example: capacity 10 × 2 batteries = 20
                 ' over 4 units gives 5.00.

@@ -168,7 +168,7 @@ Partial Public Class clStampaAsseverazione
             For i = 0 To Archivi.ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 If Archivi.ClGlobal.edificio.UnitàImmobiliari(i).Dati_Aggiuntivi.InterventoSuperBonus = True Then
                     If Archivi.ClGlobal.edificio.MiniEolici(j).listGUID_UI.Contains(Archivi.ClGlobal.edificio.UnitàImmobiliari(i).GUID) Then
-                        If Archivi.ClGlobal.edificio.MiniEolici(j).Tipo = cl_MiniEolico.E_TIPO.MICROEOLICO Then
+                        If Archivi.ClGlobal.edificio.MiniEolici(j).Tipo = cl_MiniEolico.E_TIPO.MINIEOLICO Then
                             ' Nominal power is split by the unit's share of the building surface
                             ' and scaled by 1/1000. For example, 3000 × 80 / 400 / 1000 = 0.6. A
                             ' plant linked to several incentive units adds one share per unit.

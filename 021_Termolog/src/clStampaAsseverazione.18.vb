@@ -97,7 +97,7 @@ Partial Public Class clStampaAsseverazione
                     End If
 
                     Select Case c.generatori_XML(ig).categoria
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
 
                             Dim gen_GAS As Archivi.clGeneratore_Gas_CombustibileFossile = c.generatori_XML(ig)
 
@@ -139,16 +139,16 @@ Partial Public Class clStampaAsseverazione
                             Else
                                 tipogen = "Caldaia a bassa temperatura"
                             End If
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Elettrica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Gas_Assorbimento
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Elettrica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             tipogen = "Pompa di calore"
                         Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleRiscaldamento
                             tipogen = "Teleriscaldamento"
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             tipogen = "Impianto a biomassa"
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PARETE_BIFACCIALE
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PANNELLI_SOLARI
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.FLUIDO_VETTORE
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.UTENZA_ELETTRICA
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SOLARE_TERMICO
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Utenze_non_termiche
                     End Select
 
                     ' Each generator is its own row with count "1". Efficiency is shown as a

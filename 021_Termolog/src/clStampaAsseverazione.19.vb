@@ -58,7 +58,7 @@ Partial Public Class clStampaAsseverazione
         If detrazioni Is Nothing Then
             ' Superbonus scenarios read the deduction data saved under the scenario GUID. Every
             ' other type of intervention reads the entry saved under an empty key.
-            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.ecoBonusSuperBonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.superbonus Then
+            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 Then
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize(pScenarioSelezionatoDallUtente.GUID)
             Else
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("")
@@ -168,7 +168,7 @@ Partial Public Class clStampaAsseverazione
         Dim ZoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(Archivi.ClGlobal.prog, Archivi.ClGlobal.folderTemp, False)
         ' These are the zones of the whole building. They are read again at 1772 to give each unit
         ' its useful area.
-        ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.Edificio, Archivi.ClGlobal.edificio, "", False, False, False)
+        ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, Archivi.ClGlobal.edificio, "", False, False, False)
 
         ' Only units flagged InterventoSuperBonus add to the count and the area. For example, 2
         ' flagged units out of 5, with zones of 60 and 45.5, give numUnitaIntervento 2,
@@ -245,7 +245,7 @@ Partial Public Class clStampaAsseverazione
                 If p_ed.CentraliTermiche.Item(i).Stato <> "STATODIFATTO" Then Continue For
 
                 Select Case p_ed.CentraliTermiche.Item(i).generatori_XML(j).categoria
-                    Case E_CATEGORIA_GENERATORE.CaldaiaTermica
+                    Case E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         'CALDAIE
 
                         Dim generatore As Archivi.clGeneratore_Gas_CombustibileFossile = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
@@ -330,7 +330,7 @@ Partial Public Class clStampaAsseverazione
                             End If
                         End If
 
-                    Case E_CATEGORIA_GENERATORE.PompaCalore, E_CATEGORIA_GENERATORE.MacchinaAcquaAria
+                    Case E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         'POMPE DI CALORE (compreso split e scambiatori vari e pompe calore all)
                         Dim generatore As Archivi.clPompaDiCalore = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
                         ' A heat pump that serves cooling is counted among the other generators,
@@ -353,7 +353,7 @@ Partial Public Class clStampaAsseverazione
 
                         vTLR = True
 
-                    Case E_CATEGORIA_GENERATORE.Biomassa
+                    Case E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         'BIOMASSA
                         Dim generatore As Archivi.clGeneratore_Biomassa = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
 
@@ -362,7 +362,7 @@ Partial Public Class clStampaAsseverazione
 
                         vBio = True
 
-                    Case E_CATEGORIA_GENERATORE.Cogeneratore
+                    Case E_CATEGORIA_GENERATORE.COGENERAZIONE
                         'COGENERATORE
                         Dim generatore As Archivi.clCogeneratori = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
 
@@ -371,7 +371,7 @@ Partial Public Class clStampaAsseverazione
 
                         altro_GeneratoreVeloce = True
 
-                    Case E_CATEGORIA_GENERATORE.GeneratoreElettrico
+                    Case E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                         'generatore elettrico
                         Dim generatore As Archivi.clGeneratore_EnergiaElettrica = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
 
@@ -389,7 +389,7 @@ Partial Public Class clStampaAsseverazione
 
                         altro_GeneratoreVeloce = True
 
-                    Case E_CATEGORIA_GENERATORE.Altro
+                    Case E_CATEGORIA_GENERATORE.INDEFINITO
                         ' Continue For continues the inner j loop, so Altro generators are not
                         ' counted and set no carrier flag.
                         Continue For
@@ -454,7 +454,7 @@ Partial Public Class clStampaAsseverazione
         ' The transmittance check is printed when any substitution is of type Esistente, windows
         ' included.
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Esistente Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                 sostituzioni_trasmettanza = True
             End If
         Next
@@ -553,7 +553,7 @@ Partial Public Class clStampaAsseverazione
             ' Sottofinestra. A scenario whose only existing-structure changes are Sottofinestra
             ' therefore keeps the section, merged with no rows, and its CancellaOpache region is
             ' kept.
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Esistente AndAlso
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
                     sostituzione_certificato.TipoStruttura <> E_TIPO_STRUTTURAS.Serramento Then
                 sostituzioni_opache = True
 
@@ -584,8 +584,8 @@ Partial Public Class clStampaAsseverazione
 
             For Each scostituzioni As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Esistente AndAlso
-                        (scostituzioni.TipoStruttura <> E_TIPO_STRUTTURAS.Serramento AndAlso scostituzioni.TipoStruttura <> E_TIPO_STRUTTURAS.Sottofinestra) Then
+                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
+                        (scostituzioni.TipoStruttura <> E_TIPO_STRUTTURAS.Serramento AndAlso scostituzioni.TipoStruttura <> E_TIPO_STRUTTURAS.E_FINESTRA) Then
 
 
                     Dim struttura_dopo As New Archivi.Elementi.Opaca
@@ -661,7 +661,7 @@ Partial Public Class clStampaAsseverazione
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
             ' Only Esistente substitutions of windows count for this section.
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Esistente AndAlso
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
                     sostituzione_certificato.TipoStruttura = E_TIPO_STRUTTURAS.Serramento Then
 
                 sostituzioni_serramenti = True
@@ -684,7 +684,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each scostituzioni As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Esistente AndAlso
+                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso
                         scostituzioni.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento Then
 
                     dsSsubLista_prima.Tables("serramenti").Rows.Add(
@@ -732,7 +732,7 @@ Partial Public Class clStampaAsseverazione
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
             ' Any SchermaturaSolare substitution makes the shading section appear.
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SchermaturaSolare Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
 
                 sostituzioni_schermature = True
             End If
@@ -760,7 +760,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each scostituzioni As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SchermaturaSolare Then
+                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
 
 
                     ' The dictionary maps each key to the first shading substitution that claims
@@ -769,7 +769,7 @@ Partial Public Class clStampaAsseverazione
 
                     ' A whole-building substitution is stored under the empty key. A second
                     ' whole-building substitution is ignored.
-                    If scostituzioni.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.TuttoEdificio Then
+                    If scostituzioni.EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
 
                         'aggiungo la struttura solo se non è già stata aggiunta                        
                         If dizionario_schermature.ContainsKey("") = False Then dizionario_schermature.Add("", scostituzioni)
@@ -912,7 +912,7 @@ Partial Public Class clStampaAsseverazione
         Dim sostituzioni_generatori_POST As Boolean = False
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GeneratoreTermico Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                 ' The new plant is looked up in ClGlobal.edificio. Its generators are loaded from
                 ' input before generatori_XML is read at 809.
                 Dim centrale_nuova As Archivi.cl_CentraleTermica = Archivi.ClGlobal.edificio.CentraliTermiche.Find(sostituzione_certificato.GUIDCentraleNuova) 'questo diventa nuovo impianto post
@@ -922,7 +922,7 @@ Partial Public Class clStampaAsseverazione
 
                     Dim mod_or_man As String = "-"
                     Select Case gen.categoria
-                        Case E_CATEGORIA_GENERATORE.CaldaiaTermica
+                        Case E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             ' etaS is printed only for condensing boilers; other boilers print
                             ' "-".
                             If CType(gen, Archivi.clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione = True Then
@@ -943,7 +943,7 @@ Partial Public Class clStampaAsseverazione
                             gen_out_.GUID = gen.GUID_XML
 
                             list_caldaie.Add(gen_out_)
-                        Case E_CATEGORIA_GENERATORE.PompaCalore, E_CATEGORIA_GENERATORE.MacchinaAcquaAria
+                        Case E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             Dim pdc As Archivi.clPompaDiCalore = gen
                             Dim est_cop = Double.MinValue
                             Dim est_eer = Double.MinValue
@@ -969,7 +969,7 @@ Partial Public Class clStampaAsseverazione
 
                             list_pdc.Add(gen_out_)
 
-                        Case E_CATEGORIA_GENERATORE.Cogeneratore
+                        Case E_CATEGORIA_GENERATORE.COGENERAZIONE
                             'cogeneratore
 
                             Dim pdc As Archivi.clCogeneratori = gen
@@ -983,7 +983,7 @@ Partial Public Class clStampaAsseverazione
 
                             list_cogen.Add(gen_out_)
 
-                        Case E_CATEGORIA_GENERATORE.Biomassa
+                        Case E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             'BIOMASSA
                             Dim pdc As Archivi.clGeneratore_Biomassa = gen
 
@@ -1010,7 +1010,7 @@ Partial Public Class clStampaAsseverazione
 
 
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GeneratoreTermico Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
 
                 ' A generator substitution without a new plant GUID adds nothing to list_ibrido.
                 If sostituzione_certificato.GUIDCentraleNuova <> "" Then
@@ -1028,7 +1028,7 @@ Partial Public Class clStampaAsseverazione
                     For jj = 0 To centrale.generatori_XML.Count - 1
 
                         'caldaie condensazione
-                        If centrale.generatori_DB(jj).Categoria = E_CATEGORIA_GENERATORE.CaldaiaTermica AndAlso CType(centrale.generatori_XML(jj), Archivi.clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione = True Then
+                        If centrale.generatori_DB(jj).Categoria = E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE AndAlso CType(centrale.generatori_XML(jj), Archivi.clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione = True Then
                             ' The structs are overwritten on each match inside one plant. Only the
                             ' last condensing boiler and the last heat pump serving H or W of that
                             ' plant are kept. An earlier boiler or heat pump of the same plant
@@ -1047,8 +1047,8 @@ Partial Public Class clStampaAsseverazione
                         End If
 
                         'pdc
-                        If centrale.generatori_DB(jj).Categoria = E_CATEGORIA_GENERATORE.MacchinaAcquaAria OrElse
-                        centrale.generatori_DB(jj).Categoria = E_CATEGORIA_GENERATORE.PompaCalore Then
+                        If centrale.generatori_DB(jj).Categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
+                        centrale.generatori_DB(jj).Categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
 
 
                             If centrale.generatori_XML(jj).Serve_H = True OrElse centrale.generatori_XML(jj).Serve_W = True Then
@@ -1473,7 +1473,7 @@ Partial Public Class clStampaAsseverazione
 
             ' The solar thermal section appears when at least one integration is solar thermal,
             ' and the loop stops at the first one.
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.IntegrazioneSolare AndAlso sostituzione_certificato.isSolareTermico Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO AndAlso sostituzione_certificato.isSolareTermico Then
 
                 sostituzioni_solare_termico = True
                 Exit For
@@ -1503,7 +1503,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.IntegrazioneSolare Then
+                If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
 
 
                     ' Rows come only from substitutions whose GUIDSolareTermico matches a system
@@ -1582,7 +1582,7 @@ Partial Public Class clStampaAsseverazione
         '================================================
         sostituzioni_solare_termico = False
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.IntegrazioneSolare AndAlso sostituzione_certificato.isSolareFotovoltaico Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO AndAlso sostituzione_certificato.isSolareFotovoltaico Then
                 sostituzioni_solare_termico = True
                 Exit For
             End If
@@ -1604,7 +1604,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.IntegrazioneSolare Then
+                If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                     ' Every photovoltaic system is compared with each integration substitution
                     ' through GUIDSolareFoto.
                     For iii As Integer = 0 To Archivi.ClGlobal.edificio.SolariFotovoltaici.Count - 1
@@ -1721,7 +1721,7 @@ Partial Public Class clStampaAsseverazione
         sostituzioni_generatori_POST = False
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SistemaBacs Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                 sostituzioni_generatori_POST = True
 
             End If
@@ -1746,7 +1746,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each scostituzioni As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SistemaBacs Then
+                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                     ' A BACS service prints "SI" when its Impianto object exists, and "NO"
                     ' otherwise.
@@ -1805,7 +1805,7 @@ Partial Public Class clStampaAsseverazione
         sostituzioni_generatori_POST = False
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Colonnine_Ricarica_Auto Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA Then
 
                 sostituzioni_generatori_POST = True
 
@@ -1827,7 +1827,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each scostituzioni As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Colonnine_Ricarica_Auto Then
+                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA Then
 
                     ' Every charging-point row prints the project's DataDIA in the current
                     ' culture's short date format.
@@ -1874,7 +1874,7 @@ Partial Public Class clStampaAsseverazione
         sostituzioni_generatori_POST = False
         For Each sostituzione_certificato In pScenarioSelezionatoDallUtente.Sostituzioni
 
-            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BarriereArchitettoniche Then
+            If sostituzione_certificato.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE Then
 
                 sostituzioni_generatori_POST = True
 
@@ -1894,7 +1894,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each scostituzioni As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
-                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BarriereArchitettoniche Then
+                If scostituzioni.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE Then
 
                     dsSsubLista_prima.Tables("barriere").Rows.Add(
                             scostituzioni.CostoOutput
@@ -2033,10 +2033,10 @@ Partial Public Class clStampaAsseverazione
         ' With centralized heating the zones of the whole building are read. Otherwise only the
         ' zones of GUID_CentraleTermica are read.
         If Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-            ZoneRiscaldate_2.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.Edificio, Archivi.ClGlobal.edificio, "", False, False)
+            ZoneRiscaldate_2.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, Archivi.ClGlobal.edificio, "", False, False)
 
         Else
-            ZoneRiscaldate_2.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.CentraleTermica, Archivi.ClGlobal.edificio, GUID_CentraleTermica, False, False)
+            ZoneRiscaldate_2.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Archivi.ClGlobal.edificio, GUID_CentraleTermica, False, False)
 
         End If
 
@@ -2118,7 +2118,7 @@ Partial Public Class clStampaAsseverazione
             For i_c = 0 To Archivi.ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 If Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i_c).Dati_Aggiuntivi.InterventoSuperBonus = True Then
                     If Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).listGUID_UI.Contains(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i_c).GUID) Then
-                        If Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).Tipo = Archivi.cl_MiniEolico.E_TIPO.uu Then
+                        If Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).Tipo = Archivi.cl_MiniEolico.E_TIPO.MINIEOLICO Then
                             ' Mini-wind power is shared per flagged unit the turbine serves:
                             ' PotNomEl × unit Superficie_2013 / building Superficie_2013 / 1000.
                             ' For example, 3000 × 80 / 400 / 1000 = 0.6. Tipo uu adds to the
@@ -2126,7 +2126,7 @@ Partial Public Class clStampaAsseverazione
                             ' as PpiccoFV. A building Superficie_2013 of 0 produces an infinite or
                             ' NaN Double, not an exception.
                             sommatoria_potenzaMiniEolicoCorretta += (Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).PotNomEl * Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i_c).Superficie_2013 / Archivi.ClGlobal.edificio.Superficie_2013 / 1000)
-                        ElseIf Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).Tipo = Archivi.cl_MiniEolico.E_TIPO.nr2013 Then
+                        ElseIf Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).Tipo = Archivi.cl_MiniEolico.E_TIPO.FOTOVOLTAICO Then
                             sommatoria_potenzaFV += (Archivi.ClGlobal.edificio.MiniEolici.Item(i_v).PotNomEl * Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i_c).Superficie_2013 / Archivi.ClGlobal.edificio.Superficie_2013 / 1000)
                         End If
 

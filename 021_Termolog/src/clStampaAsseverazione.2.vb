@@ -25,10 +25,10 @@ Partial Public Class clStampaAsseverazione
             ' Only scenarios calculated for SuperBonus count, and among them only window,
             ' branched-frame and shading interventions.
             If Not pScenari(i).CalcolatoInSuperBonus Then Continue For
-            If (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.finestre_e_infisso) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.SerramentiRamificati) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.schermature) Then
+            If (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN2) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN2) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN2) Then
 
                 For j = 0 To pScenari(i).Sostituzioni.Count - 1
-                    If pScenari(i).Sostituzioni(j).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Schermature Then
+                    If pScenari(i).Sostituzioni(j).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
                         caratteristica = Archivi.Elementi.FinestraPerStampa.TipoSchermaturaDaIndexAString(pScenari(i).Sostituzioni(j).Schermatura.TipoSchermatura)
                         caratteristica = caratteristica + " " + Archivi.Elementi.FinestraPerStampa.PosizioneSchermaturaDaIndexAString(pScenari(i).Sostituzioni(j).Schermatura.TipoSchermatura, pScenari(i).Sostituzioni(j).Schermatura.PosizioneSchermatura, pScenari(i).Sostituzioni(j).Schermatura.TipoTenda, pScenari(i).Sostituzioni(j).Schermatura.PosizioneTenda)
                         caratteristica = caratteristica + " " + Archivi.Elementi.FinestraPerStampa.ColoreSchermatuaDaIndexAString(pScenari(i).Sostituzioni(j).Schermatura.TipoSchermatura, pScenari(i).Sostituzioni(j).Schermatura.Colore)
@@ -37,10 +37,10 @@ Partial Public Class clStampaAsseverazione
                         ' A whole-layer replacement gives the characteristic to every window of
                         ' the project. "ilseguente" gives it only to the windows whose GUIDs are
                         ' listed.
-                        If pScenari(i).Sostituzioni(j).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.intera_stratigrafia Then
+                        If pScenari(i).Sostituzioni(j).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
 
                             Dim colFinestre = New clCollezioneFinestre(foldertemp)
-                            colFinestre.RetrieveFromDB(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), p_prog, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.perNome, "", False, False)
+                            colFinestre.RetrieveFromDB(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), p_prog, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Descrizione_asc, "", False, False)
 
                             For Each w In colFinestre
                                 ' Dictionary.Add throws if a window name is already present. This
@@ -49,7 +49,7 @@ Partial Public Class clStampaAsseverazione
                                 grigliaValori.Add(w.Nome, caratteristica)
                             Next
 
-                        ElseIf pScenari(i).Sostituzioni(j).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.ilseguente Then
+                        ElseIf pScenari(i).Sostituzioni(j).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Selezione Then
 
                             For Each s In pScenari(i).Sostituzioni(j).Estensione
                                 Dim elemento As New Archivi.Elementi.Finestra(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), p_prog, foldertemp)
@@ -146,7 +146,7 @@ Partial Public Class clStampaAsseverazione
             If registroDetrazioni Is Nothing Then
                 ' Condominium and integral retrofit scenarios keep their deduction register under
                 ' the scenario's own GUID. All other types read the shared register.
-                If s.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.RiqualificazioneCondominio OrElse s.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.RiqualifIntegrale Then
+                If s.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO OrElse s.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus Then
                     registroDetrazioni = BonusFiscali.clIstanzaDetrazioni.DeSerialize(s.GUID)
                 Else
                     registroDetrazioni = BonusFiscali.clIstanzaDetrazioni.DeSerialize("")
@@ -252,10 +252,10 @@ Partial Public Class clStampaAsseverazione
         Dim ListaFilePerSeSTESSA As New List(Of String)
         For i = 0 To pScenari.Count - 1
             If Not pScenari(i).CalcolatoInSuperBonus Then Continue For
-            If (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.gruppoTermico) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.SerramentiRamificati) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.schermature) Then
+            If (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN3) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN2) OrElse (pScenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.REN2) Then
 
                 For j = 0 To pScenari(i).Sostituzioni.Count - 1
-                    If pScenari(i).Sostituzioni(j).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.sostituzionedicentrale Then
+                    If pScenari(i).Sostituzioni(j).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                         ' A central replacement with no new central GUID has no generator to
                         ' certify.
                         If pScenari(i).Sostituzioni(j).GUIDCentraleNuova = "" Then Continue For
@@ -266,7 +266,7 @@ Partial Public Class clStampaAsseverazione
                             ' Category is read from generatori_DB while the generator itself is
                             ' taken from generatori_XML at the same index, so both lists must stay
                             ' aligned item by item.
-                            If c.generatori_DB(k).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia Then
+                            If c.generatori_DB(k).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                                 If DirectCast(c.generatori_XML(k), Archivi.clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione = True Then
 
                                     Dim TemplateSorgente As String = Path.Combine(Strumenti.Programma.Folder_Templates(), "Asseverazione_caldaie.doc")

@@ -138,7 +138,7 @@ Partial Public Class clStampaAsseverazione
             scenariFiltr = New List(Of Scenario)
         End If
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.iReen_Combinato_Involucro_Impianti OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.iReen_Involucro Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.REN1 Then
 
             For Each rc In pScenari
 
@@ -146,8 +146,8 @@ Partial Public Class clStampaAsseverazione
                 ' Envelope and combined scenarios are never returned here, and neither is the
                 ' selected one. Only other scenarios that contain the same replacement, matched by
                 ' GUID, are kept.
-                If rc.GUID <> pScenarioSelezionatoDallUtente.GUID AndAlso rc.TipoDiIntervento <> Scenario.E_TIPO_REN.iReen_Combinato_Involucro_Impianti Then
-                    If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.iReen_Involucro Then
+                If rc.GUID <> pScenarioSelezionatoDallUtente.GUID AndAlso rc.TipoDiIntervento <> Scenario.E_TIPO_REN.COLLETTIVO Then
+                    If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.REN1 Then
                         For Each s In rc.Sostituzioni
                             If sostituzione.GUID = s.GUID AndAlso Not scenariFiltr.Contains(rc) Then
                                 scenariFiltr.Add(rc)
@@ -184,14 +184,14 @@ Partial Public Class clStampaAsseverazione
 
     Private Sub dammiRisparmio(pScenarioSelezionatoDallUtente As Scenario, ui As UnitàImmobiliare, Sostituzione As Sostituzione, ByRef scenFatti As List(Of String), ByRef risparmio As Double)
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.iReen_Combinato_Involucro_Impianti OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.iReen_Involucro Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.REN1 Then
 
             For Each rc In pScenari
                 ' scenFatti is shared across calls so that each scenario's saving is counted at
                 ' most once. It must not be Nothing.
                 If Not scenFatti.Contains(rc.GUID) Then
-                    If rc.GUID <> pScenarioSelezionatoDallUtente.GUID AndAlso rc.TipoDiIntervento <> Scenario.E_TIPO_REN.iReen_Combinato_Involucro_Impianti Then
-                        If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.iReen_Involucro Then
+                    If rc.GUID <> pScenarioSelezionatoDallUtente.GUID AndAlso rc.TipoDiIntervento <> Scenario.E_TIPO_REN.COLLETTIVO Then
+                        If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.REN1 Then
                             For Each s In rc.Sostituzioni
                                 If Sostituzione.GUID = s.GUID Then
                                     ' Assigns rather than adds: when several matching scenarios
@@ -224,12 +224,12 @@ Partial Public Class clStampaAsseverazione
 
     Private Sub dammiRisparmio(pScenarioSelezionatoDallUtente As Scenario, Sostituzione As Sostituzione, ByRef scenFatti As List(Of String), ByRef risparmio As Double)
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.iReen_Combinato_Involucro_Impianti OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.iReen_Involucro Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.REN1 Then
 
             For Each rc In pScenari
                 If Not scenFatti.Contains(rc.GUID) Then
-                    If rc.GUID <> pScenarioSelezionatoDallUtente.GUID AndAlso rc.TipoDiIntervento <> Scenario.E_TIPO_REN.iReen_Combinato_Involucro_Impianti Then
-                        If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.iReen_Involucro Then
+                    If rc.GUID <> pScenarioSelezionatoDallUtente.GUID AndAlso rc.TipoDiIntervento <> Scenario.E_TIPO_REN.COLLETTIVO Then
+                        If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.REN1 Then
                             For Each s In rc.Sostituzioni
                                 If Sostituzione.GUID = s.GUID Then
                                     ' Sums across scenarios. Two matching scenarios saving 1200

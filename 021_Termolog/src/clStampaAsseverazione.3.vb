@@ -44,14 +44,14 @@ Partial Public Class clStampaAsseverazione
             ' even when CalcolatoInSuperBonus is False, while other types need the calculation and
             ' must not be VERIFICA or ND.
             If pScenari(i_scen).CalcolatoInSuperBonus _
-            AndAlso (pScenari(i_scen).TipoDiIntervento <> Scenario.E_TIPO_REN.VERIFICA _
-                     AndAlso pScenari(i_scen).TipoDiIntervento <> Scenario.E_TIPO_REN.ND) _
-            OrElse CBool(pScenari(i_scen).TipoDiIntervento = Scenario.E_TIPO_REN.NUOVO_EDIFICIO) Then
+            AndAlso (pScenari(i_scen).TipoDiIntervento <> Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA _
+                     AndAlso pScenari(i_scen).TipoDiIntervento <> Scenario.E_TIPO_REN.NONASSEGNATO) _
+            OrElse CBool(pScenari(i_scen).TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO) Then
 
                 For i_scen_c = 0 To pScenari(i_scen).Sostituzioni.Count - 1
                     ' Only central-plant replacements that name a new plant are used, so Find is
                     ' never asked for an empty GUID.
-                    If pScenari(i_scen).Sostituzioni(i_scen_c).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Centrale _
+                    If pScenari(i_scen).Sostituzioni(i_scen_c).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE _
                     AndAlso pScenari(i_scen).Sostituzioni(i_scen_c).GUIDCentraleNuova <> "" Then
 
                         Dim caldaia_scenario As cl_CentraleTermica = p_ed.CentraliTermiche.Find(pScenari(i_scen).Sostituzioni(i_scen_c).GUIDCentraleNuova)
@@ -63,7 +63,7 @@ Partial Public Class clStampaAsseverazione
                             ' The category is read from generatori_DB at the same index as
                             ' generatori_XML, so the two lists must have the same length and
                             ' order.
-                            If caldaia_scenario.generatori_DB(i_gene).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaie_biomassa Then
+                            If caldaia_scenario.generatori_DB(i_gene).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
 
                                 Dim templateload As String = IO.Path.Combine(Programma.Folder_Templates, "Asseverazione_caldaieBiomassa.doc")
                                 ' Each boiler gets its own working file, named after its GUID. Two
@@ -381,21 +381,21 @@ Partial Public Class clStampaAsseverazione
         ' qualifying scenario only, with NUOVO_EDIFICIO accepted regardless of calculation.
         For idxScen = 0 To pScenari.Count - 1
             If pScenari(idxScen).CalcolatoInSuperBonus _
-            AndAlso (pScenari(idxScen).TipoDiIntervento <> Scenario.E_TIPO_REN.VERIFICA _
-                     AndAlso pScenari(idxScen).TipoDiIntervento <> Scenario.E_TIPO_REN.ND) _
-            OrElse CBool(pScenari(idxScen).TipoDiIntervento = Scenario.E_TIPO_REN.NUOVO_EDIFICIO) Then
+            AndAlso (pScenari(idxScen).TipoDiIntervento <> Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA _
+                     AndAlso pScenari(idxScen).TipoDiIntervento <> Scenario.E_TIPO_REN.NONASSEGNATO) _
+            OrElse CBool(pScenari(idxScen).TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO) Then
 
 
                 For idxSostituzioni = 0 To pScenari(idxScen).Sostituzioni.Count - 1
-                    If pScenari(idxScen).Sostituzioni(idxSostituzioni).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Centrale _
+                    If pScenari(idxScen).Sostituzioni(idxSostituzioni).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE _
                     AndAlso pScenari(idxScen).Sostituzioni(idxSostituzioni).GUIDCentraleNuova <> "" Then
 
                         Dim CentraleUsata As cl_CentraleTermica = p_ed.CentraliTermiche.Find(pScenari(idxScen).Sostituzioni(idxSostituzioni).GUIDCentraleNuova)
 
                         For idxgen = 0 To CentraleUsata.generatori_XML.Count - 1
                             ' Both electric and gas heat pumps are listed.
-                            If CentraleUsata.generatori_DB(idxgen).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE _
-                            OrElse CentraleUsata.generatori_DB(idxgen).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE_A_GAS _
+                            If CentraleUsata.generatori_DB(idxgen).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE _
+                            OrElse CentraleUsata.generatori_DB(idxgen).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO _
                             Then
 
                                 Dim COP As Double = Double.MinValue

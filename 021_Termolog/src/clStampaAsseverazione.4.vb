@@ -88,10 +88,10 @@ Partial Public Class clStampaAsseverazione
         ' NuovaCostruzione.
         For i1 = 0 To pScenari.Count - 1
             If pScenari(i1).CalcolatoInSuperBonus Then
-                If pScenari(i1).TipoDiIntervento = Scenario.E_TIPO_REN.Demolizione_e_Ricostruzione OrElse pScenari(i1).TipoDiIntervento = Scenario.E_TIPO_REN.ManutenzioneStraordinaria OrElse pScenari(i1).TipoDiIntervento = Scenario.E_TIPO_REN.NuovaCostruzione Then
+                If pScenari(i1).TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO OrElse pScenari(i1).TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO OrElse pScenari(i1).TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then
 
                     For i = 0 To pScenari(i1).Sostituzioni.Count - 1
-                        If pScenari(i1).Sostituzioni(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Centrale Then
+                        If pScenari(i1).Sostituzioni(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                             ' An empty GUID means the substitution has no new central, so nothing
                             ' is looked up.
                             If pScenari(i1).Sostituzioni(i).GUIDCentraleNuova <> "" Then
@@ -106,7 +106,7 @@ Partial Public Class clStampaAsseverazione
                                 ' list, so both lists must hold the same generators in the same
                                 ' order, and the DB list must be at least as long.
                                 For k = 0 To Cie.generatori_XML.Count - 1
-                                    If Cie.generatori_DB(k).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.combustione Then
+                                    If Cie.generatori_DB(k).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                                         ' Every condensing-check candidate in the combustion
                                         ' category must be a clGeneratore_Gas_CombustibileFossile.
                                         ' Any other type makes CType throw InvalidCastException
@@ -116,7 +116,7 @@ Partial Public Class clStampaAsseverazione
                                             bCldacond.Add(Cie.generatori_XML(k))
                                         End If
                                     End If
-                                    If Cie.generatori_DB(k).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompe_di_calore_idroniche OrElse Cie.generatori_DB(k).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompe_di_calore_aria Then
+                                    If Cie.generatori_DB(k).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse Cie.generatori_DB(k).Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                         If Cie.generatori_XML(k).Serve_H OrElse Cie.generatori_XML(k).Serve_W Then
                                             ok2 = True
                                             pdc.Add(Cie.generatori_XML(k))
@@ -352,7 +352,7 @@ Partial Public Class clStampaAsseverazione
         For i1 = 0 To pScenari.Count - 1
             If pScenari(i1).CalcolatoInSuperBonus Then
                 For i = 0 To pScenari(i1).Sostituzioni.Count - 1
-                    If pScenari(i1).Sostituzioni(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Struttura Then
+                    If pScenari(i1).Sostituzioni(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                         ' DescDopo names the element. U-values print with three decimals, so 0.28
                         ' becomes 0.280 with the culture's separator.
                         tabelEdifici.Tables("ElementoED_U").Rows.Add(pScenari(i1).Sostituzioni(i).DescDopo, dammiTipoStruttura(pScenari(i1).Sostituzioni(i).TipoStruttura), pScenari(i1).Sostituzioni(i).Uprima.ToString("N3"), pScenari(i1).Sostituzioni(i).Udopo.ToString("N3"))
@@ -372,23 +372,23 @@ Partial Public Class clStampaAsseverazione
     ''' </summary>
     Private Function dammiTipoStruttura(tipostu As Sostituzione.E_TIPO_STRUTTURAS) As String
         Select Case tipostu
-            Case Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                 Return "Cassonetto"
-            Case Sostituzione.E_TIPO_STRUTTURAS.Copertura
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                 Return "Copertura"
-            Case Sostituzione.E_TIPO_STRUTTURAS.Finestra
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                 Return "Finestra"
-            Case Sostituzione.E_TIPO_STRUTTURAS.Parete
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                 Return "Parete"
-            Case Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                 Return "Pavimento"
-            Case Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                 Return "Ponte termico"
-            Case Sostituzione.E_TIPO_STRUTTURAS.Porta
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                 Return "Porta"
-            Case Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                 Return "Soffitto"
-            Case Sostituzione.E_TIPO_STRUTTURAS.StrutturaVersoTerreno
+            Case Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                 Return "Struttura verso terreno"
             Case Else
                 Return ""

@@ -92,7 +92,7 @@ Partial Public Class clStampaAsseverazione
         For j As Integer = 0 To pScenari.Count - 1
             If pScenari.Item(j).CalcolatoInSuperBonus Then
                 For k As Integer = 0 To pScenari.Item(j).Sostituzioni.Count - 1
-                    If pScenari.Item(j).Sostituzioni.Item(k).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.STR_Opaca Then
+                    If pScenari.Item(j).Sostituzioni.Item(k).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                         ' U values are formatted with "N3" in the current culture. For example,
                         ' 0.2456 becomes "0.246", or "0,246" under an Italian culture; group
                         ' separators appear from 1000 upward.

@@ -53,8 +53,8 @@ Partial Public Class clStampaAsseverazione
                             For ZZ As Integer = 0 To ccH.generatori_XML.Count - 1
                                 ' These flags are never reset, so a match in any plant or zone
                                 ' stays set for the final decision.
-                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Trainante Then found_Trainante = True
-                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Boiler Then found_Subalterno = True
+                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then found_Trainante = True
+                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then found_Subalterno = True
                                 'o è una caldaia tradievlarix o uno scalda acqua elettrico
                                 If found_Trainante AndAlso found_Subalterno Then Exit For
                             Next
@@ -78,8 +78,8 @@ Partial Public Class clStampaAsseverazione
 
                             'controllo se è sostituita la caldaia e lo scaldacqua
                             For ZZ As Integer = 0 To ccH.generatori_XML.Count - 1
-                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Trainante Then found_Trainante = True
-                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Boiler Then found_Subalterno = True
+                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then found_Trainante = True
+                                If ccH.generatori_DB(ZZ).Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then found_Subalterno = True
                                 'o è una caldaia tradievlarix o uno scalda acqua elettrico
                                 If found_Trainante AndAlso found_Subalterno Then Exit For
                             Next

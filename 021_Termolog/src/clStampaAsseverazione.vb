@@ -159,10 +159,10 @@ Partial Public Class clStampaAsseverazione
             ' intervention is coibentazione, ambiguo or altro, the substitution is of type
             ' coibentazione, and the structure is one of the four listed kinds.
             If pScenari(j).CalcolatoInSuperBonus Then
-                If pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.coibentazione OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.ambiguo OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.altro Then
+                If pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 Then
                     For w = 0 To pScenari(j).Sostituzioni.Count - 1
-                        If pScenari(j).Sostituzioni(w).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.coibentazione Then
-                            If pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.perimetraleVerticale OrElse pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.perimetraleOrizzontale OrElse pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.soloTerraEsterna OrElse pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.perimetraleVoltaInfEsterno Then
+                        If pScenari(j).Sostituzioni(w).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
+                            If pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE OrElse pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA OrElse pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO OrElse pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO Then
 
                                 ' Four values for the four columns. "N3" gives three decimals with
                                 ' the current culture's separators, for example 0.4567 becomes
@@ -258,13 +258,13 @@ Partial Public Class clStampaAsseverazione
         'Recupero 
         For j = 0 To pScenari.Count - 1
             If pScenari(j).CalcolatoInSuperBonus Then
-                If pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.coibentazione OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.ambiguo OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.altro Then
+                If pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 Then
                     For w = 0 To pScenari(j).Sostituzioni.Count - 1
-                        If pScenari(j).Sostituzioni(w).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.coibentazione Then
+                        If pScenari(j).Sostituzioni(w).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                             ' Only perimetraleVerticale elements are listed here. The other
                             ' structure kinds accepted by Stampa_CoibentazioneStrutture are
                             ' skipped.
-                            If pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.perimetraleVerticale Then
+                            If pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE Then
 
                                 ' Three positional values matching the three columns above.
                                 dsEmbedded.Tables("ElementoED_U").Rows.Add(pScenari(j).Sostituzioni(w).DescDopo, pScenari(j).Sostituzioni(w).Uprima.ToString("N3"), pScenari(j).Sostituzioni(w).Udopo.ToString("N3"))
@@ -363,11 +363,11 @@ Partial Public Class clStampaAsseverazione
                 ' The intervention filter accepts serramento instead of coibentazione. Scenarios
                 ' marked ambiguo or altro can therefore feed both this statement and the
                 ' insulation one.
-                If pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.serramento OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.ambiguo OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.altro Then
+                If pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 OrElse pScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 Then
                     For w = 0 To pScenari(j).Sostituzioni.Count - 1
                         ' Substitutions are still selected by Tipo coibentazione, narrowed to
                         ' TipoStruttura serramento.
-                        If pScenari(j).Sostituzioni(w).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.coibentazione AndAlso pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.serramento Then
+                        If pScenari(j).Sostituzioni(w).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso pScenari(j).Sostituzioni(w).TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.serramento Then
                             dsEmbedded.Tables("ElementoED_U").Rows.Add(pScenari(j).Sostituzioni(w).DescDopo, dammiTipoStruttura(pScenari(j).Sostituzioni(w).TipoStruttura), pScenari(j).Sostituzioni(w).Uprima.ToString("N3"), pScenari(j).Sostituzioni(w).Udopo.ToString("N3"))
                         End If
                     Next

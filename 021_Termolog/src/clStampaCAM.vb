@@ -80,7 +80,7 @@ Public Class clStampaCAM
             ' Each certification result is loaded from XML the first time its GUID is requested
             ' and reused by later chapters in the same run.
             If Not dictCertif.ContainsKey(GUID_Certificazione) Then
-                Dim r As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Nessuno, False)
+                Dim r As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
 
                 r.CaricaDaXML()
                 dictCertif.Add(GUID_Certificazione, r)
@@ -144,8 +144,8 @@ Public Class clStampaCAM
     ''' </summary>
     Private ReadOnly Property Intervento1_2 As Boolean
         Get
-            Return prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Nuovo_Edificio _
-                    OrElse prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_Importane__Edificio
+            Return prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione _
+                    OrElse prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
         End Get
     End Property
 
@@ -709,7 +709,7 @@ Public Class clStampaCAM
             ' Zones are loaded once and used for both tables. A unit's useful area is the sum of
             ' SupUtile over the zones whose GUID_UI matches it.
             Dim collZoneRisc As New Edificio.clCollezione_ZoneRiscaldate(clGlobal.prog, clGlobal.folderTemp, False)
-            collZoneRisc.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.TUTTO, clGlobal.edificio, "", False, False, False)
+            collZoneRisc.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, clGlobal.edificio, "", False, False, False)
 
             For Each uimm In clGlobal.edificio.unitàImmobiliari
                 Dim sup_utile = 0.0
@@ -900,24 +900,24 @@ Public Class clStampaCAM
         If verificheUI IsNot Nothing AndAlso verificheUI.Eta.VerificaRichiesta Then
             For Each elem In verificheUI.Eta.ElementiVerificati
 
-                Dim serv As clGlobal.E_SERVIZIO = clGlobal.E_SERVIZIO.Riscaldamento
+                Dim serv As clGlobal.E_SERVIZIO = clGlobal.E_SERVIZIO.H
                 Dim l() = elem.Tag.Split("|")
                 ' The first tag segment holds the E_SERVIZIO number and the string converts
                 ' implicitly to the enum. If the conversion fails the error is skipped and serv
                 ' keeps Riscaldamento. When several elements share a service, the last one wins.
                 serv = l(0)
                 Select Case serv
-                    Case clGlobal.E_SERVIZIO.Riscaldamento
+                    Case clGlobal.E_SERVIZIO.H
                         etah = elem.Valore.ToString("N3")
                         etah_lim = elem.Limite.ToString("N3")
                         etah_verifica = elem.Verificato_ToString
 
-                    Case clGlobal.E_SERVIZIO.ACS
+                    Case clGlobal.E_SERVIZIO.W
                         etaw = elem.Valore.ToString("N3")
                         etaw_lim = elem.Limite.ToString("N3")
                         etaw_verifica = elem.Verificato_ToString
 
-                    Case clGlobal.E_SERVIZIO.Raffrescamento
+                    Case clGlobal.E_SERVIZIO.C
                         'Aggiunta la verifica di Etac (cen2018)
                         etac = elem.Valore.ToString("N3")
                         etac_lim = elem.Limite.ToString("N3")
@@ -1893,7 +1893,7 @@ Public Class clStampaCAM
 
         ' Canc_nuovi is visible only for Nuovo_Edificio. Every other intervention, including
         ' Ristrutturazione_Importane__Edificio, shows Canc_ristrutturazioni.
-        If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Nuovo_Edificio Then
+        If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione Then
             GruppoVisibile(doc, "Canc_nuovi", True)
             GruppoVisibile(doc, "Canc_ristrutturazioni", False)
         Else
@@ -2698,7 +2698,7 @@ Public Class clStampaCAM
 
         ' Controterra structures come first in the annex, then the open and non-glazed ones.
         For cont As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
-            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_CONTROTERRA Then
+            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                 If prog.IstanzaProprieta.gb_Strutture(cont).utilizzata Then
 
                     Dim istanza As New Termolog.Archivi.Elementi.PrecalcolataPerStampa(False, CInt(prog.IstanzaProprieta.gb_Strutture(cont).id), clGlobal.File_DB, prog, clGlobal.folderTemp)
@@ -2729,9 +2729,9 @@ Public Class clStampaCAM
 
 
         For cont As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
-            If (prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_APERTA) Or (prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STR_NON_VETRATA) Then
+            If (prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA) Or (prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA) Then
                 ' Opaque structures of type Vetro go to the glazing annex instead.
-                If prog.IstanzaProprieta.gb_Strutture(cont).TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.Vetro Then
+                If prog.IstanzaProprieta.gb_Strutture(cont).TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 
                     If prog.IstanzaProprieta.gb_Strutture(cont).utilizzata Then
                         Dim istanza As New Termolog.Archivi.Elementi.OpacaPerStampa(CInt(prog.IstanzaProprieta.gb_Strutture(cont).id), clGlobal.File_DB, prog, True, True, clGlobal.folderTemp)
@@ -2812,9 +2812,9 @@ Public Class clStampaCAM
 
         For cont As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             'aggiunta stampa separata solo stratigrafia vetro doppio 27/01/2017
-            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_APERTA Then
+            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
                 ' Only Vetro-type opaque structures are printed here, with stratigraphy alone.
-                If prog.IstanzaProprieta.gb_Strutture(cont).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.Vetro Then
+                If prog.IstanzaProprieta.gb_Strutture(cont).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 
                     If prog.IstanzaProprieta.gb_Strutture(cont).utilizzata Then
                         Dim istanza As New Termolog.Archivi.Elementi.OpacaPerStampa(CInt(prog.IstanzaProprieta.gb_Strutture(cont).id), clGlobal.File_DB, prog, True, True, ClGlobal.folderTemp)
@@ -2855,7 +2855,7 @@ Public Class clStampaCAM
 
         For cont As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             ' 7° stampa strutture TERRENO E APERTA (NO controterra):
-            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO_SU_TERRENO Then
+            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
 
                 If prog.IstanzaProprieta.gb_Strutture(cont).utilizzata Then
                     Dim istanza As New Termolog.Archivi.Elementi.PavimentoPerStampa(prog.SoloCERTIFICAZIONE, prog, prog.IstanzaProprieta.gb_Strutture(cont).id, ClGlobal.folderTemp)
@@ -2893,13 +2893,13 @@ Public Class clStampaCAM
 
         For cont As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             '5° stampa ponti :
-            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTI_TERMICI Then
+            If prog.IstanzaProprieta.gb_Strutture(cont).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                 If prog.IstanzaProprieta.GB_Strutture(cont).UTILIZZATA Then
 
                     Dim idPonte As Integer = CInt(prog.IstanzaProprieta.GB_Strutture(cont).ID)
                     Dim istanza As New TERMOLOG.Archivi.Elementi.PonteTermicoPerStampa(idPonte, clGlobal.File_DB, prog, clGlobal.folderTemp)
                     'NEW PSI_TER
-                    If istanza.MetodoCalcolo = TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.PonteTermicoRegione Then
+                    If istanza.MetodoCalcolo = TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC Then
                         istanza.StampaAbacoRegione()
                     Else
                         istanza.Stampa()

@@ -164,9 +164,9 @@ Public Class clStampaDiagnosiConsip
         ' and the results cite the same appendix; 12 applies to every intervention type not listed
         ' here.
         Dim Riferimento_Normativo_in_Tabella As String = "Appendice 12 del Capitolato tecnico CONSIP"
-        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sostituzione_generatore_range_12_35kw Then
+        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore Then
             Riferimento_Normativo_in_Tabella = "Appendice 11 del Capitolato tecnico CONSIP"
-        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sost_aumento_Pgen_fino_potenza_max_consentita_range_12_35kw Then
+        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE Then
             Riferimento_Normativo_in_Tabella = "Appendice 9 del Capitolato tecnico CONSIP"
         End If
 
@@ -322,9 +322,9 @@ Public Class clStampaDiagnosiConsip
         ' Same appendix choice as on the cover; appended after Risultati_TableEdificio because
         ' that call replaces both lists.
         Dim Riferimento_Normativo_in_Tabella As String = "Appendice 12 del Capitolato tecnico CONSIP"
-        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sostituzione_generatore_range_12_35kw Then
+        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore Then
             Riferimento_Normativo_in_Tabella = "Appendice 11 del Capitolato tecnico CONSIP"
-        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sost_aumento_Pgen_fino_potenza_max_consentita_range_12_35kw Then
+        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE Then
             Riferimento_Normativo_in_Tabella = "Appendice 9 del Capitolato tecnico CONSIP"
         End If
 

@@ -40,41 +40,41 @@ Partial Public Class clStampaInterventoSuperbonus
 				' With arguments the function name is a call, and the enum argument resolves it to
 				' the per-service overload rather than to this function. Without arguments the
 				' name is the running total.
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.riscaldamento)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.H)
 			End If
 			If Not pDiagnosi.EdificioNonDotatoDiImpianto_ACS_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.acs)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.W)
 			End If
 			If Not pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.raffrescamento)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.C)
 			End If
 			If Not pDiagnosi.EdificioNonDotatoDiImpianto_ILL_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.illuminazione)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.L)
 			End If
 			If Not pDiagnosi.EdificioNonDotatoDiImpianto_VENT_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.ventilazione)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.V)
 			End If
 			If Not pDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.trasporto)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.T)
 			End If
 		Else
 			If Not TERMOLOG.Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.riscaldamento)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.H)
 			End If
 			If Not TERMOLOG.Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.acs)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.W)
 			End If
 			If Not TERMOLOG.Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.raffrescamento)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.C)
 			End If
 			If Not TERMOLOG.Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.illuminazione)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.L)
 			End If
 			If Not TERMOLOG.Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.ventilazione)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.V)
 			End If
 			If Not TERMOLOG.Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 Then
-				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.trasporto)
+				GetQdel_Combustibile += GetQdel_Combustibile(cosa, E_SINGOLO_SERVIZIO.T)
 			End If
 		End If
 
@@ -104,17 +104,17 @@ Partial Public Class clStampaInterventoSuperbonus
 			For Each U As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
 				For m As Short = 0 To 11
 					Select Case singoloServizio
-						Case E_SINGOLO_SERVIZIO.riscaldamento
+						Case E_SINGOLO_SERVIZIO.H
 							GetQdel_CombustibileDyn += U.outCG_H_2013.Qel_ScopertoDaCG(m)
-						Case E_SINGOLO_SERVIZIO.acs
+						Case E_SINGOLO_SERVIZIO.W
 							GetQdel_CombustibileDyn += U.outCG_W_2013.Qel_ScopertoDaCG(m)
-						Case E_SINGOLO_SERVIZIO.raffrescamento
+						Case E_SINGOLO_SERVIZIO.C
 							GetQdel_CombustibileDyn += U.outCG_C_2013.Qel_ScopertoDaCG(m)
-						Case E_SINGOLO_SERVIZIO.illuminazione
+						Case E_SINGOLO_SERVIZIO.L
 							GetQdel_CombustibileDyn += U.outCG_L_2013.Qel_ScopertoDaCG(m)
-						Case E_SINGOLO_SERVIZIO.ventilazione
+						Case E_SINGOLO_SERVIZIO.V
 							GetQdel_CombustibileDyn += U.outCG_V_2013.Qel_ScopertoDaCG(m)
-						Case E_SINGOLO_SERVIZIO.trasporto
+						Case E_SINGOLO_SERVIZIO.T
 							GetQdel_CombustibileDyn += U.outCG_T_2013.Qel_ScopertoDaCG(m)
 					End Select
 				Next
@@ -122,54 +122,54 @@ Partial Public Class clStampaInterventoSuperbonus
 		Else
 			Dim centr As Boolean
 			Select Case singoloServizio
-				Case E_SINGOLO_SERVIZIO.riscaldamento
+				Case E_SINGOLO_SERVIZIO.H
 					' The flags come from ClGlobal.edificio, not from the field edificio.
 					centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-				Case E_SINGOLO_SERVIZIO.acs
+				Case E_SINGOLO_SERVIZIO.W
 					centr = ClGlobal.edificio.CENTRALIZZATO_ACS
-				Case E_SINGOLO_SERVIZIO.raffrescamento
+				Case E_SINGOLO_SERVIZIO.C
 					centr = ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
 				' Lighting, ventilation and transport take the heating centralisation flag.
 				' Changing that flag moves all four services between the building-level and the
 				' per-unit source.
-				Case E_SINGOLO_SERVIZIO.illuminazione
+				Case E_SINGOLO_SERVIZIO.L
 					centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-				Case E_SINGOLO_SERVIZIO.ventilazione
+				Case E_SINGOLO_SERVIZIO.V
 					centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
-				Case E_SINGOLO_SERVIZIO.trasporto
+				Case E_SINGOLO_SERVIZIO.T
 					centr = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
 			End Select
 			If centr Then
 				Select Case singoloServizio
 					' A centralised service is read once from the building-level calculation unit
 					' and assigned, not added per unit.
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileDyn = DettagliImpianto.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileDyn = DettagliImpianto.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileDyn = DettagliImpianto.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-					Case E_SINGOLO_SERVIZIO.illuminazione
+					Case E_SINGOLO_SERVIZIO.L
 						GetQdel_CombustibileDyn = DettagliImpianto.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-					Case E_SINGOLO_SERVIZIO.ventilazione
+					Case E_SINGOLO_SERVIZIO.V
 						GetQdel_CombustibileDyn = DettagliImpianto.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
-					Case E_SINGOLO_SERVIZIO.trasporto
+					Case E_SINGOLO_SERVIZIO.T
 						GetQdel_CombustibileDyn = DettagliImpianto.UnitaCalcoloT_CENTRALIZZATA.Qdel_i_PerVettore(cosa)
 				End Select
 			Else
 				For Each U As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In DettagliImpianto.UnitàImmobiliari
 					Select Case singoloServizio
-						Case E_SINGOLO_SERVIZIO.riscaldamento
+						Case E_SINGOLO_SERVIZIO.H
 							GetQdel_CombustibileDyn += U.out_UnitaCalcoloH_2013.Qdel_i_PerVettore(cosa)
-						Case E_SINGOLO_SERVIZIO.acs
+						Case E_SINGOLO_SERVIZIO.W
 							GetQdel_CombustibileDyn += U.out_UnitaCalcoloW_2013.Qdel_i_PerVettore(cosa)
-						Case E_SINGOLO_SERVIZIO.raffrescamento
+						Case E_SINGOLO_SERVIZIO.C
 							GetQdel_CombustibileDyn += U.out_UnitaCalcoloC_2013.Qdel_i_PerVettore(cosa)
-						Case E_SINGOLO_SERVIZIO.illuminazione
+						Case E_SINGOLO_SERVIZIO.L
 							GetQdel_CombustibileDyn += U.out_UnitaCalcoloL_2013.Qdel_i_PerVettore(cosa)
-						Case E_SINGOLO_SERVIZIO.ventilazione
+						Case E_SINGOLO_SERVIZIO.V
 							GetQdel_CombustibileDyn += U.out_UnitaCalcoloV_2013.Qdel_i_PerVettore(cosa)
-						Case E_SINGOLO_SERVIZIO.trasporto
+						Case E_SINGOLO_SERVIZIO.T
 							GetQdel_CombustibileDyn += U.out_UnitaCalcoloT_2013.Qdel_i_PerVettore(cosa)
 					End Select
 				Next
@@ -189,107 +189,107 @@ Partial Public Class clStampaInterventoSuperbonus
 		Select Case cosa
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GAS_NATURALE_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GAS_NATURALE_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GAS_NATURALE_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GASOLIO_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GASOLIO_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GASOLIO_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GPL_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GPL_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_GPL_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_OLIO_COMBUSTIBILE_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_BIOMASSA_SOLIDA_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_C
-					Case E_SINGOLO_SERVIZIO.illuminazione
+					Case E_SINGOLO_SERVIZIO.L
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_L
-					Case E_SINGOLO_SERVIZIO.ventilazione
+					Case E_SINGOLO_SERVIZIO.V
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_V
-					Case E_SINGOLO_SERVIZIO.trasporto
+					Case E_SINGOLO_SERVIZIO.T
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_ENERGIA_ELETTRICA_T
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_TELERISCALDAMENTO_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_TELERISCALDAMENTO_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_TELERISCALDAMENTO_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_CARBONE_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_CARBONE_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_CARBONE_C
 				End Select
-			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_RIFIUTI_SOLIDI_URBANI_C
 				End Select
 			Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
 				Select Case singoloServizio
-					Case E_SINGOLO_SERVIZIO.riscaldamento
+					Case E_SINGOLO_SERVIZIO.H
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_H
-					Case E_SINGOLO_SERVIZIO.acs
+					Case E_SINGOLO_SERVIZIO.W
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_W
-					Case E_SINGOLO_SERVIZIO.raffrescamento
+					Case E_SINGOLO_SERVIZIO.C
 						GetQdel_CombustibileMensile = outTAILORED.Qdel_i_TELERAFFRESCAMENTO_C
 				End Select
 		End Select

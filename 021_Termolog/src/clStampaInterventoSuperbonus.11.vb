@@ -86,17 +86,17 @@ Partial Public Class clStampaInterventoSuperbonus
             Scenario.EPIL2 = outCertificazione.Ep_L_nren
             Scenario.EPIinvolucroL2 = 0
 
-            Scenario.Qp_BiomassaSolida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.BIO_MASSA_SOLIDA, False, Qp_BiomassaSolida1)
-            Scenario.Qp_BiomassaLiquida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.BIO_MASSA_LIQUIDA, False, Qp_BiomassaSolida1)
+            Scenario.Qp_BiomassaSolida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, False, Qp_BiomassaSolida1)
+            Scenario.Qp_BiomassaLiquida2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, False, Qp_BiomassaSolida1)
             Scenario.Qp_EnergiaElettrica2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA, False, Qp_BiomassaSolida1)
-            Scenario.Qp_Gas2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GAS, False, Qp_BiomassaSolida1)
+            Scenario.Qp_Gas2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, False, Qp_BiomassaSolida1)
             Scenario.Qp_Gasolio2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GASOLIO, False, Qp_BiomassaSolida1)
             Scenario.Qp_GPL2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GPL, False, Qp_BiomassaSolida1)
             Scenario.Qp_OlioComb2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, False, Qp_BiomassaSolida1)
             Scenario.Qp_Teleriscaldamento2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, False, Qp_BiomassaSolida1)
-            Scenario.Qp_Teleraffrescamento2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA_CED, False, Qp_BiomassaSolida1)
+            Scenario.Qp_Teleraffrescamento2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento, False, Qp_BiomassaSolida1)
             Scenario.Qp_Carbone2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.CARBONE, False, Qp_BiomassaSolida1)
-            Scenario.Qp_Rifiuti2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.RIFIUTI, False, Qp_BiomassaSolida1)
+            Scenario.Qp_Rifiuti2 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, False, Qp_BiomassaSolida1)
 
             Scenario.ValutazioneEcobonus.DatiInput.QualitàInverno2 = outCertificazione.Certificazione_Legge90.Indicatore_Fabbricato_Inverno
             Scenario.ValutazioneEcobonus.DatiInput.QualitàEstate2 = outCertificazione.Certificazione_Legge90.Indicatore_Fabbricato_Estate
@@ -146,17 +146,17 @@ Partial Public Class clStampaInterventoSuperbonus
 
             Scenario.EpglNRen1 = outCertificazione.Ep_gl_nren
 
-            Scenario.Qp_BiomassaSolida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.BIO_MASSA_SOLIDA, False, Qp_BiomassaSolida1)
-            Scenario.Qp_BiomassaLiquida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.BIO_MASSA_LIQUIDA, False, Qp_BiomassaSolida1)
+            Scenario.Qp_BiomassaSolida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, False, Qp_BiomassaSolida1)
+            Scenario.Qp_BiomassaLiquida1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, False, Qp_BiomassaSolida1)
             Scenario.Qp_EnergiaElettrica1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA, False, Qp_BiomassaSolida1)
-            Scenario.Qp_Gas1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GAS, False, Qp_BiomassaSolida1)
+            Scenario.Qp_Gas1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, False, Qp_BiomassaSolida1)
             Scenario.Qp_Gasolio1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GASOLIO, False, Qp_BiomassaSolida1)
             Scenario.Qp_GPL1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GPL, False, Qp_BiomassaSolida1)
             Scenario.Qp_OlioComb1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, False, Qp_BiomassaSolida1)
             Scenario.Qp_Teleriscaldamento1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, False, Qp_BiomassaSolida1)
-            Scenario.Qp_Teleraffrescamento1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA_CED, False, Qp_BiomassaSolida1)
+            Scenario.Qp_Teleraffrescamento1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento, False, Qp_BiomassaSolida1)
             Scenario.Qp_Carbone1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.CARBONE, False, Qp_BiomassaSolida1)
-            Scenario.Qp_Rifiuti1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.RIFIUTI, False, Qp_BiomassaSolida1)
+            Scenario.Qp_Rifiuti1 = outCertificazione.VettoreEnergetico_EnergiaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, False, Qp_BiomassaSolida1)
 
 
             ' A GUID equal to the building's means the whole building: its area is used and
@@ -205,7 +205,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ' Solar thermal leaves before the Legge90 intervention type and plant flags are
             ' written, so those keep whatever values they already had. The SuperBonus GUIDs
             ' and unit count above are still updated.
-            If Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.SISTEMI_SOLARI_TERMICI Then Exit Sub
+            If Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN6 Then Exit Sub
 
             ' SOSTITUZIONE_INFISSI is the default. Opaque-element work takes precedence over a
             ' generator replacement. The threshold is strict, so exactly 25 percent counts as
@@ -215,13 +215,13 @@ Partial Public Class clStampaInterventoSuperbonus
             Archivi.ClGlobal.prog.boolSostituzione_Generatore = Scenario.HaSostituzioneDiGeneratore
             If Scenario.HaSostituzioneDiOpache(True) Then
                 If Scenario.ValutazioneDetrazioni.DatiInput.InterventoSuperficiePerc > 25 Then
-                    Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.COIBENTAZIONE_GT_25P
+                    Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 Else
-                    Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.COIBENTAZIONE_LT_25P
+                    Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 End If
             Else
                 If Scenario.HaSostituzioneDiGeneratore Then
-                    Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_CALDAIA
+                    Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 End If
             End If
 

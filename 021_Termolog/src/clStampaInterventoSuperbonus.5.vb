@@ -23,7 +23,7 @@ Partial Public Class clStampaInterventoSuperbonus
         Dim listaNomiFileSolare As New List(Of String)
         Dim listaSostituzioni As New List(Of Certificazione.Sostituzione)
         For Each xSost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-            If xSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOLARE Then
+            If xSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                 If xSost.GUIDSolareFoto <> "" Then
                     For index As Integer = 0 To ClGlobal.edificio.SolariFotovoltaici.Count - 1
                         If ClGlobal.edificio.SolariFotovoltaici(index).GUID = xSost.GUIDSolareFoto Then
@@ -87,7 +87,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ' Every SOLARE measure of the scenario gets a row here, including ones with no GUID
             ' and ones for other plants. Each plant's section therefore lists all of them.
             For Each xScenario As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If xScenario.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOLARE Then
+                If xScenario.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                     dsStampa.Tables("gSolare").Rows.Add(xScenario.TestoSostituzione)
                 End If
             Next

@@ -23,7 +23,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ' Only CORRENTE and RENOVATIO_14377 scenarios load deduction data stored under their
             ' own GUID. Every other scenario type reads the entry stored with an empty string
             ' argument.
-            If (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.CORRENTE) Or (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.RENOVATIO_14377) Then
+            If (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO) Or (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus) Then
 
                 mIstanzaDET = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize(scenario.GUID)
             Else
@@ -135,7 +135,7 @@ Partial Public Class clStampaInterventoSuperbonus
         ' replacement.
         If pProgettoCorrente.SuperBonusProgettista Then
             mTesto.Append(Termolog.Archivi.clDati.INTERVENTI_LEGGE90_Da_Enum_a_String(pProgettoCorrente.TipoIntervento_Legge90))
-        ElseIf Not (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.CORRENTE) Then
+        ElseIf Not (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO) Then
             ' Called before Minore25, haSostituzioneDiStrutture and haSostituzioneDelGeneratore
             ' are read here. It also comes before CongruitàStrutture and the surface totals are
             ' used in the scenario table.
@@ -186,7 +186,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
         'Inserimento dei dati dello scenario
 
-        If Not ((scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.CORRENTE) OrElse (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.RENOVATIO_14377)) Then
+        If Not ((scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO) OrElse (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus)) Then
 
             'DATI SCENARIO
             Template_Dt = New DataSet
@@ -1378,15 +1378,15 @@ Partial Public Class clStampaInterventoSuperbonus
                     ' columns at "-". Services other than Riscaldamento, ACS and RAFFRESCAMENTO
                     ' are ignored.
                     Select Case CType(ver.ElementiVerificati(j).Tag.Split("|")(0), Termolog.Archivi.ClGlobal.E_SERVIZIO)
-                        Case Termolog.Archivi.ClGlobal.E_SERVIZIO.Riscaldamento
+                        Case Termolog.Archivi.ClGlobal.E_SERVIZIO.H
                             valore_H = ver.ElementiVerificati(j).Valore.ToString("N3")
                             limite_H = ver.ElementiVerificati(j).Limite.ToString("N3")
                             ver_H = IIf(ver.ElementiVerificati(j).Verificato, "SI", "NO")
-                        Case Termolog.Archivi.ClGlobal.E_SERVIZIO.ACS
+                        Case Termolog.Archivi.ClGlobal.E_SERVIZIO.W
                             valore_W = ver.ElementiVerificati(j).Valore.ToString("N3")
                             limite_W = ver.ElementiVerificati(j).Limite.ToString("N3")
                             ver_W = IIf(ver.ElementiVerificati(j).Verificato, "SI", "NO")
-                        Case Termolog.Archivi.ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+                        Case Termolog.Archivi.ClGlobal.E_SERVIZIO.C
                             valore_C = ver.ElementiVerificati(j).Valore.ToString("N3")
                             limite_C = ver.ElementiVerificati(j).Limite.ToString("N3")
                             ver_C = IIf(ver.ElementiVerificati(j).Verificato, "SI", "NO")

@@ -61,21 +61,21 @@ Partial Public Class clStampaInterventoSuperbonus
 
         ' True if the shared area of Solaio, SoffittoNonAbitato or TettoPiano is above zero. The
         ' If(..., True, ...) is an OR of the three.
-        Dim ok_isolamento_orizzontali As Boolean = If((scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio) > 0 OrElse scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SoffittoNonAbitato) > 0), True, scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TettoPiano) > 0)
+        Dim ok_isolamento_orizzontali As Boolean = If((scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO) > 0 OrElse scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO) > 0), True, scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) > 0)
         ' In SuperBonusProgettista mode, the project's declared interventions replace every flag
         ' computed from the scenario areas.
         If (Archivi.ClGlobal.prog.SuperBonusProgettista) Then ok_isolamento_orizzontali = Archivi.ClGlobal.prog.InterventiProgetto.IsolamentoOpachePiu25Orizzontali
 
         ' Uses <> 0, not > 0 as the horizontal check does, so any nonzero area counts.
-        Dim ok_isolamento_verticali As Boolean = scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ParetePerimetraleVerticale) <> 0
+        Dim ok_isolamento_verticali As Boolean = scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStrutturaComune(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) <> 0
         If (Archivi.ClGlobal.prog.SuperBonusProgettista) Then ok_isolamento_verticali = Archivi.ClGlobal.prog.InterventiProgetto.IsolamentoOpachePiu25Verticali
 
         ' The "less than 25%" flags read SuperficiePerStruttura rather than
         ' SuperficiePerStrutturaComune.
-        Dim ok_isolamento_orizzontali_meno25 As Boolean = If((scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio) > 0 OrElse scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SoffittoNonAbitato) > 0), True, scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.TettoPiano) > 0)
+        Dim ok_isolamento_orizzontali_meno25 As Boolean = If((scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO) > 0 OrElse scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO) > 0), True, scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) > 0)
         If (Archivi.ClGlobal.prog.SuperBonusProgettista) Then ok_isolamento_orizzontali_meno25 = Archivi.ClGlobal.prog.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali
 
-        Dim ok_isolamento_verticali_meno25 As Boolean = scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ParetePerimetraleVerticale) <> 0
+        Dim ok_isolamento_verticali_meno25 As Boolean = scenario.ValutazioneDetrazioni.DatiInput.SuperficiePerStruttura(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) <> 0
         If (Archivi.ClGlobal.prog.SuperBonusProgettista) Then ok_isolamento_verticali_meno25 = Archivi.ClGlobal.prog.InterventiProgetto.IsolamentoOpacheMeno25Verticali
 
         Dim ok_isolamento_opaco_ZNR As Boolean
@@ -103,11 +103,11 @@ Partial Public Class clStampaInterventoSuperbonus
         Else
             ok_isolamento_opaco_ZNR = scenario.ValutazioneDetrazioni.DatiInput.SuperficieOpacheZNR > 0
             ok_isolamento_copertura_ZNR = scenario.ValutazioneDetrazioni.DatiInput.SuperficieCopertureZNR > 0
-            ok_schermature = scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SchermatureSolari)
+            ok_schermature = scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE)
             ok_fotovoltaico = scenario.ValutazioneDetrazioni.DatiInput.InterventoSuSolareFotovoltaico
             ok_batterie = scenario.ValutazioneDetrazioni.DatiInput.PotenzaBatterieFotovoltaico > 0
             ok_colonnine = scenario.HaInstallazioneDiColonnine()
-            ok_bacs = scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS)
+            ok_bacs = scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS)
 
             ok_barriere = scenario.HaEliminazioneBarriereArchitettoniche()
         End If
@@ -160,23 +160,23 @@ Partial Public Class clStampaInterventoSuperbonus
         ' SUPERBONUS 90
         ' SUPERBONUS 70
         ' SUPERBONUS 65
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB110)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB90)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB70)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB65)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65)
 
         ' Each call merges a separate region named after its incentive, all into the same open
         ' document.
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Caldaie)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_FACCIATE)
 
         ' BONUS BARRIERE
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.barrierearchitetton)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_BARRIERE)
 
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione75)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione70)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione65)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione60)
-        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione50)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOPRA_25_QUALITA_MEDIA)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOPRA_25)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOTTO_25)
+        stampaAccessoDetrazioni(doc, scenario, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_NO_PARTICOMUNI)
 
         ' Saving to the same path replaces the template with the filled document.
         doc.Save(Template)
@@ -198,27 +198,27 @@ Partial Public Class clStampaInterventoSuperbonus
         ' These names must match the group regions in the template. Caldaie uses "90", while
         ' defaultSB90 uses "SB90".
         Select Case tipoBonus
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB110
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS
                 NomeTAB = "110"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB90
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90
                 NomeTAB = "SB90"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB70
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70
                 NomeTAB = "SB70"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.defaultSB65
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65
                 NomeTAB = "SB65"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Caldaie
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_FACCIATE
                 NomeTAB = "90"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.barrierearchitetton
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_BARRIERE
                 NomeTAB = "barriere"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione75
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOPRA_25_QUALITA_MEDIA
                 NomeTAB = "75"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione70
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOPRA_25
                 NomeTAB = "70"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione65
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS
                 NomeTAB = "65"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione60
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOTTO_25
                 NomeTAB = "60"
-            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.detrazione50
+            Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_NO_PARTICOMUNI
                 NomeTAB = "50"
         End Select
 

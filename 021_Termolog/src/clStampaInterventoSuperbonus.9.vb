@@ -166,17 +166,17 @@ Partial Public Class clStampaInterventoSuperbonus
 
             ' The global window replacement row is printed first, followed by the incentivised
             ' windows row if that type is present.
-            If mUI.InterventoPresente(MassimaleIntervento.TipoInterventoMassimale.SostituzioneGlobaleInfissi) Then
-                mInt = mUI.Interventi(MassimaleIntervento.TipoInterventoMassimale.SostituzioneGlobaleInfissi)
+            If mUI.InterventoPresente(MassimaleIntervento.TipoInterventoMassimale.Serramenti) Then
+                mInt = mUI.Interventi(MassimaleIntervento.TipoInterventoMassimale.Serramenti)
                 ds.Tables("Trainanti").Rows.Add(stampaDettaglioSpese(mInt, mUI.Nome, True))
-                If mUI.InterventoPresente(MassimaleIntervento.TipoInterventoMassimale.infissiIncentivabili) Then
-                    mInt = mUI.Interventi(MassimaleIntervento.TipoInterventoMassimale.infissiIncentivabili)
+                If mUI.InterventoPresente(MassimaleIntervento.TipoInterventoMassimale.Serramenti_Schermature) Then
+                    mInt = mUI.Interventi(MassimaleIntervento.TipoInterventoMassimale.Serramenti_Schermature)
                     ds.Tables("Trainanti").Rows.Add(stampaDettaglioSpese(mInt, mUI.Nome, True))
                 End If
             Else
                 ' Without global replacement, the incentivised windows row is added with no
                 ' InterventoPresente check.
-                mInt = mUI.Interventi(MassimaleIntervento.TipoInterventoMassimale.infissiIncentivabili)
+                mInt = mUI.Interventi(MassimaleIntervento.TipoInterventoMassimale.Serramenti_Schermature)
                 ds.Tables("Trainanti").Rows.Add(stampaDettaglioSpese(mInt, mUI.Nome, True))
             End If
 
@@ -205,11 +205,11 @@ Partial Public Class clStampaInterventoSuperbonus
             ' The two window types were already printed in Trainanti and are skipped here to avoid
             ' duplicate rows.
             For Each inter As MassimaleIntervento In mUI.Interventi.Values
-                If inter.TipoIntervento = MassimaleIntervento.TipoInterventoMassimale.SostituzioneGlobaleInfissi Then
+                If inter.TipoIntervento = MassimaleIntervento.TipoInterventoMassimale.Serramenti Then
                     Continue For
                 End If
 
-                If inter.TipoIntervento = MassimaleIntervento.TipoInterventoMassimale.infissiIncentivabili Then
+                If inter.TipoIntervento = MassimaleIntervento.TipoInterventoMassimale.Serramenti_Schermature Then
                     Continue For
                 End If
 
@@ -297,17 +297,17 @@ Partial Public Class clStampaInterventoSuperbonus
             ' Ecobonus and the _Detrazione types set neither flag. No building or unit rows are
             ' then produced, and both cancellaEcobonus regions are deleted below.
             Select Case tipoBonus
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SismaAcquistaCasa, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SismaBonus, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.EcoSisma
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SISMABONUS_UNA_CLASSE, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SismaBonus, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_SISMABONUS_UNA_CLASSE
                     edificio = True
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Superbonus_110, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SOFFITTE, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.AltroBonus
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_90, Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_70
                     trainati = True
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Ecobonus_110
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SUPERBONUS_65
                     edificio = True
                     trainati = True
                 Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Ecobonus
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.Ecobonus_Detrazione
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.EcoSisma_Detrazione
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.AltroBonus_Detrazione
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_PARTICOMUNI_SOTTO_25
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_SISMABONUS_DUE_CLASSE
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUSCASA
             End Select
             If edificio Then
                 Dim mUI As MassimaleUI = mAgg.MassimaliEdificio
@@ -331,7 +331,7 @@ Partial Public Class clStampaInterventoSuperbonus
                 ' When AltroIntervento is present with its cost ignored, every row of this
                 ' building is printed with scriviRimanenza False. Those rows can then show "-" as
                 ' remainder.
-                Dim ignoraCosto As Boolean = mUI.InterventoPresenteIgnoraCosto(MassimaleIntervento.TipoInterventoMassimale.AltroIntervento)
+                Dim ignoraCosto As Boolean = mUI.InterventoPresenteIgnoraCosto(MassimaleIntervento.TipoInterventoMassimale.SDF_UI)
                 For Each inter As MassimaleIntervento In mUI.Interventi.Values
                     If Not mUI.InterventoPresente(inter.TipoIntervento) Then
                         Continue For
@@ -363,7 +363,7 @@ Partial Public Class clStampaInterventoSuperbonus
                 For Each udp As MassimaleUI In mAgg.MassimaliUI.Values
                     ' ignoraCosto is evaluated per unit, so one unit's AltroIntervento does not
                     ' affect the other units' rows.
-                    ignoraCosto = udp.InterventoPresenteIgnoraCosto(MassimaleIntervento.TipoInterventoMassimale.AltroIntervento)
+                    ignoraCosto = udp.InterventoPresenteIgnoraCosto(MassimaleIntervento.TipoInterventoMassimale.SDF_UI)
                     For Each inter As MassimaleIntervento In udp.Interventi.Values
                         If Not udp.InterventoPresente(inter.TipoIntervento) Then
                             Continue For
@@ -444,7 +444,7 @@ Partial Public Class clStampaInterventoSuperbonus
         ' The remainder becomes "-" only when all three hold: scriviRimanenza is False,
         ' SpesaMassima is zero or negative, and the type is not AltroIntervento. Otherwise the
         ' number is printed, even if it is zero or negative.
-        If Not scriviRimanenza AndAlso t.SpesaMassima <= 0 AndAlso Not t.TipoIntervento = MassimaleIntervento.TipoInterventoMassimale.AltroIntervento Then
+        If Not scriviRimanenza AndAlso t.SpesaMassima <= 0 AndAlso Not t.TipoIntervento = MassimaleIntervento.TipoInterventoMassimale.SDF_UI Then
             rw.Add("-")
         Else
             rw.Add(t.Rimanenza.ToString("N2"))

@@ -32,13 +32,13 @@ Public Class clStampaIsolamento
         ' Centralized heating builds one instance for the whole building; otherwise one
         ' RisultatiUI instance per dwelling unit. Entries are keyed by c.GUID.
         If p_ed.CENTRALIZZATO_Riscaldamento Then
-            c = New clCalcoloProgetto(p_ed.GUID, p_ed, p_prog, foldertemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.calcoloRiscaldamento, Nothing, Nothing)
+            c = New clCalcoloProgetto(p_ed.GUID, p_ed, p_prog, foldertemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Nothing, Nothing)
             c.mostraStato = False
             c.Calcola()
             listaIstanzaProgetto.Add(c.GUID, c)
         Else
             For Each UI As Archivi.Edificio.UnitàImmobiliare In p_ed.UnitàImmobiliari
-                c = New clCalcoloProgetto(UI.GUID, p_ed, p_prog, foldertemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.RisultatiUI, Nothing, Nothing)
+                c = New clCalcoloProgetto(UI.GUID, p_ed, p_prog, foldertemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, Nothing, Nothing)
                 c.mostraStato = False
                 c.Calcola()
                 listaIstanzaProgetto.Add(c.GUID, c)
@@ -243,7 +243,7 @@ Public Class clStampaIsolamento
             End If
         Else
 
-            verifiche_STRUTTURE = New Archivi.ElencoStrutturePerVerifica(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.REGIONE, "", Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.struttureUtilizzate, p_ed, p_prog, foldertemp)
+            verifiche_STRUTTURE = New Archivi.ElencoStrutturePerVerifica(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, "", Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, p_ed, p_prog, foldertemp)
 
             verifiche_STRUTTURE.StoCompilandoRelazioneIsolamento = True
 
@@ -276,7 +276,7 @@ Public Class clStampaIsolamento
         ' overwrites the previous copy.
         File.Copy(nomefileTEMPLATE, nomefile, True)
         Dim doc As New Syncfusion.DocIO.DLS.WordDocument
-        doc.Open(nomefile, Syncfusion.DocIO.FormatType.Word97)
+        doc.Open(nomefile, Syncfusion.DocIO.FormatType.Doc)
         ' Groups with no rows are removed, and fields left without data are cleared rather than
         ' kept as field codes.
         doc.MailMerge.RemoveEmptyGroup = True
@@ -428,12 +428,12 @@ Public Class clStampaIsolamento
             End If
 
             ''Se l'intervento è di tipo 1 o 3 (Ristrutturazione importante) allora la verifica è negativa 
-            If Not (p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO1 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO2 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO3 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO15 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO16) OrElse
-               p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.Altro_ND_N_E_C Then
+            If Not (p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_Ampliamento) OrElse
+               p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi Then
                 ' Reached when TipoIntervento_Legge90 is none of TIPO1, TIPO2, TIPO3, TIPO15,
                 ' TIPO16, or is Altro_ND_N_E_C: corrected U and limit still print, every outcome
                 ' column is "-". Centralized heating gives one row with an empty UI name.
@@ -536,12 +536,12 @@ Public Class clStampaIsolamento
 
                 ''Se l'intervento è di tipo 1 o 3 (Ristrutturazione importante) allora la verifica è negativa 
 
-                If Not (p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO1 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO2 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO3 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO15 AndAlso
-               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_TIPO16) OrElse
-               p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.Altro_ND_N_E_C Then
+                If Not (p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello AndAlso
+               p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_Ampliamento) OrElse
+               p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi Then
                     ' In bonus modes the row is labelled "Intero edificio" and the loop exits
                     ' after the first UI, so the table has one row.
                     newDataSet.Tables("Ver_TRAS").Rows.Add(IIf(ClGlobal.prog.SuperBonus OrElse ClGlobal.prog.SoloBonusFiscali, "Intero edificio", UI.Nome), corretto_Ver_TRAS, limite_Ver_TRAS, "-", corretto_PAV_TRAS, limite_PAV_TRAS, "-", corretto_Cop_TRAS, limite_Cop_TRAS, "-", corretto_Serr_TRAS, limite_Serr_TRAS, "-")
@@ -757,7 +757,7 @@ Public Class clStampaIsolamento
         File.Copy(fileTemplate, fileName, True)
         'setto i dati
         Dim doc As New Syncfusion.DocIO.DLS.WordDocument
-        doc.Open(fileName, Syncfusion.DocIO.FormatType.Word97)
+        doc.Open(fileName, Syncfusion.DocIO.FormatType.Doc)
         doc.MailMerge.RemoveEmptyGroup = True
         doc.MailMerge.RemoveEmptyParagraphs = True
         doc.MailMerge.ClearFields = True
@@ -873,15 +873,15 @@ Public Class clStampaIsolamento
             verifiche_STRUTTURE = clDetrazioni.verifiche_STRUTTURE
         Else
 
-            Dim inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.REGIONE
+            Dim inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
             ' Centralized heating is checked as RISCALDAMENTO against the building GUID,
             ' independent units as REGIONE against each UI GUID.
             If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-                inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.RISCALDAMENTO
+                inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
             Else
-                inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.REGIONE
+                inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
             End If
-            verifiche_STRUTTURE = New Archivi.ElencoStrutturePerVerifica(inputCertificazione, GUID_Certificazione, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.struttureUtilizzate, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
+            verifiche_STRUTTURE = New Archivi.ElencoStrutturePerVerifica(inputCertificazione, GUID_Certificazione, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
 
             'Rev. 695 Modifiche a stampa relazione e tabella tramite elenco naevlarix unico
             verifiche_STRUTTURE.StoCompilandoRelazioneIsolamento = True
@@ -908,17 +908,17 @@ Public Class clStampaIsolamento
         If p_prog.SuperBonus Then
             If p_prog.SuperBonusCertificatore Then
                 'supercertificatore
-                Dim c As New clSalvataggio_Involucro_2013(ClGlobal.E_QUANTO_CALCOLO.RisultatiUI, ClGlobal.E_COSA_CALCOLO.Completo, ClGlobal.E_COME_CALCOLO_INVOLUCRO.Normativa, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, ClGlobal.edificio.GUID, True, False, p_prog.SuperBonus_GUID_Scenario, False)
+                Dim c As New clSalvataggio_Involucro_2013(ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, ClGlobal.edificio.GUID, True, False, p_prog.SuperBonus_GUID_Scenario, False)
                 c.CaricaDaXML()
                 coll_INVOLUCRO_ZoneRiscaldate_BTRX = c.outINV_ZoneRiscaldate
             Else
                 'superenduser
-                Dim c As New clSalvataggio_Involucro_2013(ClGlobal.E_QUANTO_CALCOLO.RisultatiUI, ClGlobal.E_COSA_CALCOLO.Completo, ClGlobal.E_COME_CALCOLO_INVOLUCRO.Normativa, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, p_prog.SuperBonus_GUID_Scenario, False)
+                Dim c As New clSalvataggio_Involucro_2013(ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, p_prog.SuperBonus_GUID_Scenario, False)
                 c.CaricaDaXML()
                 coll_INVOLUCRO_ZoneRiscaldate_BTRX = c.outINV_ZoneRiscaldate
             End If
         Else
-            Dim clINV As clInvolucro = mdRisultati11300.CalcolaInvolucro(ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.RisultatiUI, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
+            Dim clINV As clInvolucro = mdRisultati11300.CalcolaInvolucro(ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
             coll_INVOLUCRO_ZoneRiscaldate_BTRX = clINV.ZoneRiscaldate_INV
         End If
 
@@ -997,14 +997,14 @@ Public Class clStampaIsolamento
                                 If idx_percentualiDispersione >= 0 Then listaPercentualiDispersione("Pareti")(idx_percentualiDispersione) += disp.OutINV.H_Risc(0)
                                 dati("Coefficiente H")(0) += disp.OutINV.H_Risc(0)
 
-                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PARETI
+                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                                 If btrx > 0 Then
                                     If dati("Limite")(0) Is Nothing Then dati("Limite")(0) = 0
                                     ' The slot sums AreaNetta × U limit, e.g. 12.0 × 0.28 adds
                                     ' 3.36, and a further 8.0 × 0.28 brings it to 5.60. Only
                                     ' dispersions with btrx above zero add to the limit, while the
                                     ' H slot counts all of them.
-                                    dati("Limite")(0) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(0) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!
@@ -1019,10 +1019,10 @@ Public Class clStampaIsolamento
                             Case "Pavimento"
                                 dati("Coefficiente H")(1) += disp.OutINV.H_Risc(0)
 
-                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTI
+                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If btrx > 0 Then
                                     If dati("Limite")(1) Is Nothing Then dati("Limite")(1) = 0
-                                    dati("Limite")(1) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(1) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!
@@ -1037,10 +1037,10 @@ Public Class clStampaIsolamento
                             Case "Soffitto"
                                 dati("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
 
-                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.SOFFITTI
+                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
                                 If btrx > 0 Then
                                     If dati("Limite")(2) Is Nothing Then dati("Limite")(2) = 0
-                                    dati("Limite")(2) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(2) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!
@@ -1058,10 +1058,10 @@ Public Class clStampaIsolamento
                                 ' COPERTURE category.
                                 dati("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
 
-                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.COPERTURE
+                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                                 If btrx > 0 Then
                                     If dati("Limite")(2) Is Nothing Then dati("Limite")(2) = 0
-                                    dati("Limite")(2) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(2) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!
@@ -1077,10 +1077,10 @@ Public Class clStampaIsolamento
                                 If idx_percentualiDispersione >= 0 Then listaPercentualiDispersione("Porte e cassonetti")(idx_percentualiDispersione) += disp.OutINV.H_Risc(0)
                                 dati("Coefficiente H")(3) += disp.OutINV.H_Risc(0)
 
-                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PORTE
+                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Porta
                                 If btrx > 0 Then
                                     If dati("Limite")(3) Is Nothing Then dati("Limite")(3) = 0
-                                    dati("Limite")(3) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(3) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!
@@ -1100,7 +1100,7 @@ Public Class clStampaIsolamento
                                 ' CategoriaStruttura is assigned for them.
                                 If btrx > 0 Then
                                     If dati("Limite")(4) Is Nothing Then dati("Limite")(4) = 0
-                                    dati("Limite")(4) += disp.AreaNetta * Prop.CalcolaULimite_Finestra(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(4) += disp.AreaNetta * Prop.CalcolaULimite_Finestra(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!
@@ -1124,10 +1124,10 @@ Public Class clStampaIsolamento
 
                                 ' Ground structures use the PAVIMENTI limit category but keep
                                 ' their own slot 6.
-                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTI
+                                Prop.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If btrx > 0 Then
                                     If dati("Limite")(6) Is Nothing Then dati("Limite")(6) = 0
-                                    dati("Limite")(6) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Utilizzate)
+                                    dati("Limite")(6) += disp.AreaNetta * Prop.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 'aggiunta figlio!

@@ -185,7 +185,7 @@ Partial Public Class clStampaL10_sf
         Else
             ' For a second-level renovation that does not touch the system, both tables below are
             ' filled with blanks.
-            Dim intervento_senza_impianto As Boolean = p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ristrutturazione_importante_secondo_livello AndAlso Not p_prog.boolIntervento_Coinvolge_Impianto
+            Dim intervento_senza_impianto As Boolean = p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello AndAlso Not p_prog.boolIntervento_Coinvolge_Impianto
 
             'Copio il file template all'interno della cartella corrente
             Dim templateTEST As String = Path.Combine(Programma.Folder_Templates, "L10_Schema2_CAP_06_ER_sf.doc")
@@ -313,7 +313,7 @@ Partial Public Class clStampaL10_sf
                                     Dim CALCOLO_gen_H = item.generatori_CALCOLO.FindBy_ID_DB(DB_gen_H.ID)
                                     ' Only the two heat-pump categories produce rows; other
                                     ' generators are ignored.
-                                    If item.generatori_XML(index_H).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompe_Calore_Elettriche_con_Bollitore_Separato_Primario Or item.generatori_XML(index_H).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompe_Calore_piu_Generatore_indipendente Then
+                                    If item.generatori_XML(index_H).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or item.generatori_XML(index_H).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
                                         If item.generatori_XML(index_H).Serve_H AndAlso item.generatori_XML(index_H).Serve_W Then
                                             righe.Add(item.generatori_XML(index_H).GUID_XML)
                                         End If
@@ -329,7 +329,7 @@ Partial Public Class clStampaL10_sf
                                         'CALCOLO SPF 
 
                                         Dim limtieSPF As Double
-                                        If item.generatori_XML(index_H).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompe_Calore_Elettriche_con_Bollitore_Separato_Primario Then
+                                        If item.generatori_XML(index_H).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                             'elettriche con bollitori separati primario
                                             CALCOLO_gen_H.SPF = CALCOLO_gen_H.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale + CALCOLO_gen_H.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
                                             limtieSPF = 2.4999999999999996
@@ -397,7 +397,7 @@ Partial Public Class clStampaL10_sf
                                 For index_W = 0 To item.generatori_XML.Count - 1
                                     Dim DB_gen_W = item.generatori_DB.FindByGUID_XML(item.generatori_XML(index_W).GUID_XML)
                                     Dim CALCOLO_gen_W = item.generatori_CALCOLO.FindBy_ID_DB(DB_gen_W.ID)
-                                    If item.generatori_XML(index_W).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompe_Calore_Elettriche_con_Bollitore_Separato_Primario Or item.generatori_XML(index_W).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompe_Calore_piu_Generatore_indipendente Then
+                                    If item.generatori_XML(index_W).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or item.generatori_XML(index_W).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
                                         ' Already listed from the heating loop.
                                         If righe.Contains(item.generatori_XML(index_W).GUID_XML) Then
                                             Continue For
@@ -410,7 +410,7 @@ Partial Public Class clStampaL10_sf
                                             'CALCOLO SPF 
 
                                             Dim limtieSPF As Double
-                                            If item.generatori_XML(index_W).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompe_Calore_Elettriche_con_Bollitore_Separato_Primario Then
+                                            If item.generatori_XML(index_W).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                                 'elettriche con bollitori separati primario
                                                 CALCOLO_gen_W.SPF = CALCOLO_gen_W.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale + CALCOLO_gen_W.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
                                                 limtieSPF = 2.4999999999999996

@@ -282,18 +282,18 @@ Partial Public Class clStampaL10_sf
                         ' Services other than the three listed leave their check out of every
                         ' table, although the key and name are still recorded.
                         Select Case servizio
-                            Case ClGlobal.E_SERVIZIO.ACS
+                            Case ClGlobal.E_SERVIZIO.W
                                 ' N3 uses the current culture: three decimals with group
                                 ' separators. For example, 0.8567 prints as "0.857", or "0,857"
                                 ' under an Italian culture.
                                 elemento(1) = verifica.Valore.ToString("N3")
                                 elemento(2) = verifica.Limite.ToString("N3")
                                 elemento(3) = verifica.Verificato_ToString
-                            Case ClGlobal.E_SERVIZIO.RISCALDAMENTO
+                            Case ClGlobal.E_SERVIZIO.H
                                 elemento(4) = verifica.Valore.ToString("N3")
                                 elemento(5) = verifica.Limite.ToString("N3")
                                 elemento(6) = verifica.Verificato_ToString
-                            Case ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+                            Case ClGlobal.E_SERVIZIO.C
                                 elemento(7) = verifica.Valore.ToString("N3")
                                 elemento(8) = verifica.Limite.ToString("N3")
                                 elemento(9) = verifica.Verificato_ToString
@@ -387,15 +387,15 @@ Partial Public Class clStampaL10_sf
                             End If
 
                             Select Case servizio
-                                Case ClGlobal.E_SERVIZIO.ACS
+                                Case ClGlobal.E_SERVIZIO.W
                                     elemento(1) = verifica.Valore.ToString("N3")
                                     elemento(2) = verifica.Limite.ToString("N3")
                                     elemento(3) = verifica.Verificato_ToString
-                                Case ClGlobal.E_SERVIZIO.RISCALDAMENTO
+                                Case ClGlobal.E_SERVIZIO.H
                                     elemento(4) = verifica.Valore.ToString("N3")
                                     elemento(5) = verifica.Limite.ToString("N3")
                                     elemento(6) = verifica.Verificato_ToString
-                                Case ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+                                Case ClGlobal.E_SERVIZIO.C
                                     elemento(7) = verifica.Valore.ToString("N3")
                                     elemento(8) = verifica.Limite.ToString("N3")
                                     elemento(9) = verifica.Verificato_ToString
@@ -483,7 +483,7 @@ Partial Public Class clStampaL10_sf
                             ' whether a row is produced.
                             Dim limiteGen As Double = md_VerificheDiLegge.get_LIMITE_Legge90_Caldaie_Eta100(centrale.generatori_XML(i).Pn(False, False), False)
 
-                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_Gas_e_sim Then
+                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                                 totaleGg += 1
 
                                 Dim cg2 As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile = centrale.generatori_XML(i)
@@ -495,7 +495,7 @@ Partial Public Class clStampaL10_sf
                                                               , Format(cg2.Eta100, "#,##0.000") _
                                                               , Format(limiteGen, "#,##0.000") _
                                                               , IIf(cg2.Eta100 >= limiteGen, "Si", "No")))
-                            ElseIf centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_Biomassa Then
+                            ElseIf centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                                 totaleGg += 1
 
                                 Dim cg1 As TERMOLOG.Archivi.clGeneratore_Biomassa = centrale.generatori_XML(i)
@@ -582,7 +582,7 @@ ProssimaCentrale:
                             Dim gdb As TERMOLOG.Archivi.clGeneratore_DB = centrale.generatori_DB.FindByGUID_XML(centrale.generatori_XML(i).GUID_XML)
                             Dim gc2013 As TERMOLOG.Archivi.clGeneratore_Calcolo_2013 = centrale.generatori_CALCOLO.FindBy_ID_DB(gdb.ID)
 
-                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Primario_PdC Or centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.RETE_TELERISCALDAMENTO Then
+                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO Then
                                 totaleGg += 1
 
 
@@ -753,7 +753,7 @@ ProssimaCentrale7_2_2_1:
                             Dim gdb As TERMOLOG.Archivi.clGeneratore_DB = centrale.generatori_DB.FindByGUID_XML(centrale.generatori_XML(i).GUID_XML)
                             Dim gc2013 As TERMOLOG.Archivi.clGeneratore_Calcolo_2013 = centrale.generatori_CALCOLO.FindBy_ID_DB(gdb.ID)
 
-                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Primario_PdC Or centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.RETE_TELERISCALDAMENTO Then
+                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO Then
                                 totaleGg += 1
 
                                 Dim cg3 As TERMOLOG.Archivi.clPompaDiCalore = centrale.generatori_XML(i)
@@ -918,7 +918,7 @@ ProssimaCentrale7_2_2_2:
 
                             Dim limiteGen As Double = md_VerificheDiLegge.get_LIMITE_Legge90_Caldaie_Eta100(centrale.generatori_XML(i).Pn(False, False), False)
 
-                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_Gas_e_sim Then
+                            If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                                 totaleGg += 1
 
                                 Dim cg2 As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile = centrale.generatori_XML(i)
@@ -926,7 +926,7 @@ ProssimaCentrale7_2_2_2:
                                                               , Format(cg2.Eta100, "#,##0.000") _
                                                               , Format(limiteGen, "#,##0.000") _
                                                               , IIf(cg2.Eta100 >= limiteGen, "Si", "No")))
-                            ElseIf centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_Biomassa Then
+                            ElseIf centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                                 totaleGg += 1
 
                                 Dim cg1 As TERMOLOG.Archivi.clGeneratore_Biomassa = centrale.generatori_XML(i)
@@ -1012,7 +1012,7 @@ ProssimaCentrale7_2_2_3:
                                 Dim gdb As TERMOLOG.Archivi.clGeneratore_DB = centrale.generatori_DB.FindByGUID_XML(centrale.generatori_XML(i).GUID_XML)
                                 Dim gc2013 As TERMOLOG.Archivi.clGeneratore_Calcolo_2013 = centrale.generatori_CALCOLO.FindBy_ID_DB(gdb.ID)
 
-                                If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Primario_PdC Or centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.RETE_TELERISCALDAMENTO Then
+                                If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO Then
                                     totaleGg += 1
 
                                     Dim cg3 As TERMOLOG.Archivi.clPompaDiCalore = centrale.generatori_XML(i)

@@ -26,7 +26,7 @@ Partial Public Class clStampaL10_sf
         Dim boolcomeCOSTRUZIONE_NUOVA As Boolean
         ' A new construction with no generator replacement and no work on the system prints
         ' all system fields empty. Only date, class notes and stamp are kept.
-        boolcomeCOSTRUZIONE_NUOVA = (p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.COSTRUZIONE_NUOVA) _
+        boolcomeCOSTRUZIONE_NUOVA = (p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione) _
                                     AndAlso (Not p_prog.boolSostituzione_Generatore) _
                                     AndAlso (Not p_prog.boolIntervento_Coinvolge_Impianto)
 
@@ -185,7 +185,7 @@ Partial Public Class clStampaL10_sf
             'ciclo sui fotovoltaici in base a se servono o no
 
             Dim listaSolariDiScenario As List(Of String) = Me.solariDiScenario()
-            Dim tipoCertSola As TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO = TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.PREVISTO
+            Dim tipoCertSola As TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO = TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO
             ' Loads the expected (PREVISTO) results. The scenario GUID is passed only when
             ' SuperBonusCertificatore is set, and "" otherwise.
             UnitàSolare = New TERMOLOG.clSalvataggio_DettagliImpianto_2013(tipoCertSola,
@@ -285,17 +285,17 @@ Partial Public Class clStampaL10_sf
                     pSol = UnitàSolare.SolariTermici.Find(sol.GUID)
                     If Not pSol Is Nothing Then
                         Select Case sol1.cmbACS_Riscaldamento
-                            Case TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.RISCALDAMENTO
+                            Case TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.H
                                 ' Q_sol_out and Q_sol_st_out are divided by 3.6, while Qgn_out
                                 ' is added as is.
                                 copertoSolare += pSol.outH.Q_sol_out_Stagionale / 3.6
                                 fabbisognoSolare += pSol.outH.Qgn_out_Stagionale
                                 fabbisognoSolare += pSol.outH.Q_sol_st_out_Stagionale / 3.6
-                            Case TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.ACS
+                            Case TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.W
                                 copertoSolare += pSol.outW.Q_sol_out_Stagionale / 3.6
                                 fabbisognoSolare += pSol.outW.Qgn_out_Stagionale
                                 fabbisognoSolare += pSol.outW.Q_sol_st_out_Stagionale / 3.6
-                            Case TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.RISCALDAMENTO_ACS
+                            Case TERMOLOG.Archivi.Solare.clSolare.E_SERVIZIO.HW
                                 copertoSolare += pSol.outH.Q_sol_out_Stagionale / 3.6
                                 copertoSolare += pSol.outW.Q_sol_out_Stagionale / 3.6
                                 fabbisognoSolare += pSol.outH.Qgn_out_Stagionale
@@ -807,7 +807,7 @@ Partial Public Class clStampaL10_sf
                         categoria = TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                     Case 4
                         indiceE_ON = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                        categoria = TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+                        categoria = TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Case 5
                         indiceE_ON = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                         categoria = TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
@@ -839,27 +839,27 @@ Partial Public Class clStampaL10_sf
 
                     Select Case ii
                         Case 0
-                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                             servizio_nearby = "H"
                             bolServizio = Not p_prog.EdificioNonDotatoDiImpianto_RISC_2013
                         Case 1
-                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                             servizio_nearby = "W"
                             bolServizio = Not p_prog.EdificioNonDotatoDiImpianto_ACS_2013
                         Case 2
-                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                             servizio_nearby = "C"
                             bolServizio = Not p_prog.EdificioNonDotatoDiImpianto_RAFF_2013
                         Case 3
-                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                             servizio_nearby = "L"
                             bolServizio = Not p_prog.EdificioNonDotatoDiImpianto_ILL_2013
                         Case 4
-                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                             servizio_nearby = "V"
                             bolServizio = Not p_prog.EdificioNonDotatoDiImpianto_VENT_2013
                         Case 5
-                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.TRASPORTO_ACQUA
+                            servizio1 = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
                             servizio_nearby = "T"
                             bolServizio = Not p_prog.EdificioNonDotatoDiImpianto_TRA_2013
                     End Select

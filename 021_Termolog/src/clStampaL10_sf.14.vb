@@ -76,20 +76,20 @@ Partial Public Class clStampaL10_sf
 
         ' For L10_2018_SEZ_1 and any decree not listed, both texts stay empty.
         Select Case Me.DecretoTemplate
-            Case Archivi.clProgetto.eDECRETO.DGR3868_2015
+            Case Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
                 fraseSchema123 = "dall'articolo 27 della Legge regionale 11 dicembre 2006 - n. 24 e s.m.i."
                 ' CR+LF puts each lettered item on its own line in the merged paragraph.
                 ImpegnoSchema123 = "a) il progetto relativo alle opere di cui sopra è rispondente alle prescrizioni contenute nel decreto attuativo della DGR 3868 del 17.7.2015;" & Chr(13) & Chr(10) & "b) i dati e le informazioni contenuti nella relazione tecnica sono conformi a quanto contenuto o desumibile dagli elaborati progettuali"
 
-            Case Archivi.clProgetto.eDECRETO.L10_2017_SEZ_1, Archivi.clProgetto.eDECRETO.L10_2019_SEZ_1, Archivi.clProgetto.eDECRETO.L10_2020_SEZ_1
+            Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                 fraseSchema123 = "dall'articolo 15, commi 1 e 2, del decreto legislativo 192/2005"
                 ImpegnoSchema123 = "a) il  progetto  relativo  alle  opere  di  cui  sopra  è  rispondente  alle  prescrizioni  contenute  dal  decreto legislativo 192/2005 nonché dal decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005;" & Chr(13) & Chr(10) & "b) il progetto relativo alle opere di cui sopra rispetta gli obblighi di integrazione delle fonti rinnovabili secondo i principi minimi e le decorrenze    di cui all’allegato 3, paragrafo 1, lettera c), del decreto legislativo 3 marzo 2011, n.28 e s.m.i.;" & Chr(13) & Chr(10) & "c) i dati e le informazioni contenuti nella relazione tecnica sono conformi a quanto contenuto o desumibile dagli elaborati progettuali"
 
-            Case Archivi.clProgetto.eDECRETO.DGR272_2016_SEZ_1
+            Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                 fraseSchema123 = "dall'articolo 62, comma1 della l.r. 13/2015"
                 ImpegnoSchema123 = "a) il  progetto  relativo  alle  opere  di  cui  sopra  è  rispondente  alle  prescrizioni  contenute  nell’allegato alla d.G.r. 272/2016;" & Chr(13) & Chr(10) & "b) il progetto relativo alle opere di cui sopra rispetta gli obblighi di integrazione delle fonti rinnovabili riportati al punto 9.4 dell’allegato alla d.G.r. 272/2016;" & Chr(13) & Chr(10) & "c) i dati e le informazioni contenuti nella relazione tecnica sono conformi a quanto contenuto o desumibile dagli elaborati progettuali"
 
-            Case Archivi.clProgetto.eDECRETO.L10_2018_SEZ_1
+            Case Archivi.clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
         End Select
         Dim imgTimbro As Image = Nothing
 

@@ -331,7 +331,7 @@ Partial Public Class clStampaL10_sf
                                 ' then the calculation record matched by its DB ID.
                                 da = ct.generatori_DB.FindByGUID_XML(ct.generatori_XML(i).GUID_XML)
                                 ca = ct.generatori_CALCOLO.FindBy_ID_DB(da.ID)
-                                If ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ad_ASSORBIMENTO Or ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA_A_COMPRESSIONE Then
+                                If ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                     conta += 1
                                     ' potAux is reset for each heat pump, so it only holds that
                                     ' generator's pump auxiliaries.
@@ -339,12 +339,12 @@ Partial Public Class clStampaL10_sf
                                     Dim Qgn_out_S As Double = ca.outH.Qgn_out_Stagionale + ca.outW.Qgn_out_Stagionale
                                     Dim limPdc As Double = 0.0
                                     Select Case ct.generatori_XML(i).categoria
-                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ad_ASSORBIMENTO
+                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                             ca.SPF = ca.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale + ca.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
                                             ' The absorption threshold works out to 1.15 / 0.46 =
                                             ' 2.5. The compression threshold is 1.15.
                                             limPdc = 1.15 / 0.46
-                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA_A_COMPRESSIONE
+                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                             ca.SPF = ca.outH.Qgn_in_Stagionale + ca.outW.Qgn_in_Stagionale
                                             limPdc = 1.15
                                     End Select
@@ -394,16 +394,16 @@ Partial Public Class clStampaL10_sf
                             For i = 0 To ct.generatori_XML.Count - 1
                                 da = ct.generatori_DB.FindByGUID_XML(ct.generatori_XML(i).GUID_XML)
                                 ca = ct.generatori_CALCOLO.FindBy_ID_DB(da.ID)
-                                If ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ad_ASSORBIMENTO Or ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA_A_COMPRESSIONE Then
+                                If ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or ct.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                     conta += 1
                                     potAux = 0.0
                                     Dim Qgn_out_S As Double = ca.outH.Qgn_out_Stagionale + ca.outW.Qgn_out_Stagionale
                                     Dim limPdc As Double = 0.0
                                     Select Case ct.generatori_XML(i).categoria
-                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ad_ASSORBIMENTO
+                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                             ca.SPF = ca.outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale + ca.outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale
                                             limPdc = 1.15 / 0.46
-                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA_A_COMPRESSIONE
+                                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                             ca.SPF = ca.outH.Qgn_in_Stagionale + ca.outW.Qgn_in_Stagionale
                                             limPdc = 1.15
                                     End Select

@@ -323,17 +323,17 @@ Partial Public Class clStampaL10_sf
                 End If
 
                 Select Case servizio
-                    Case clGlobal.E_SERVIZIO.Riscaldamento
+                    Case clGlobal.E_SERVIZIO.H
                         '----    estraggo H
                         riga_dati(1) = e.Valore.ToString("N3")
                         riga_dati(2) = e.Limite.ToString("N3")
                         riga_dati(3) = e.Verificato_ToString
-                    Case clGlobal.E_SERVIZIO.ACS
+                    Case clGlobal.E_SERVIZIO.W
                         '----    estraggo W
                         riga_dati(4) = e.Valore.ToString("N3")
                         riga_dati(5) = e.Limite.ToString("N3")
                         riga_dati(6) = e.Verificato_ToString
-                    Case clGlobal.E_SERVIZIO.Raffrescamento
+                    Case clGlobal.E_SERVIZIO.C
                         '----    estraggo C
                         riga_dati(7) = e.Valore.ToString("N3")
                         riga_dati(8) = e.Limite.ToString("N3")
@@ -427,17 +427,17 @@ Partial Public Class clStampaL10_sf
                     End If
 
                     Select Case servizio
-                        Case clGlobal.E_SERVIZIO.Riscaldamento
+                        Case clGlobal.E_SERVIZIO.H
                             '----    estraggo H
                             riga_dati(1) = e.Valore.ToString("N3")
                             riga_dati(2) = e.Limite.ToString("N3")
                             riga_dati(3) = e.Verificato_ToString
-                        Case clGlobal.E_SERVIZIO.ACS
+                        Case clGlobal.E_SERVIZIO.W
                             '----    estraggo W
                             riga_dati(4) = e.Valore.ToString("N3")
                             riga_dati(5) = e.Limite.ToString("N3")
                             riga_dati(6) = e.Verificato_ToString
-                        Case clGlobal.E_SERVIZIO.Raffrescamento
+                        Case clGlobal.E_SERVIZIO.C
                             '----    estraggo C
                             riga_dati(7) = e.Valore.ToString("N3")
                             riga_dati(8) = e.Limite.ToString("N3")

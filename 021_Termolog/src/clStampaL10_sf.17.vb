@@ -137,15 +137,15 @@ Partial Public Class clStampaL10_sf
                         ' unchanged. For example, with ACS only, Q_sol 3600, Qgn 2000 and Q_sol_st
                         ' 1800 give q_sol 1000 and q_g 2000 + 500 = 2500, which is 40%.
                         Select Case slr.cmbACS_Riscaldamento
-                            Case Archivi.Solare.clSolare.E_SERVIZIO.RISCALDAMENTO
+                            Case Archivi.Solare.clSolare.E_SERVIZIO.H
                                 q_sol += slr_cl.outH.Q_sol_out_Stagionale / 3.6
                                 q_g += slr_cl.outH.Qgn_out_Stagionale
                                 q_g += slr_cl.outH.Q_sol_st_out_Stagionale / 3.6
-                            Case Archivi.Solare.clSolare.E_SERVIZIO.ACS
+                            Case Archivi.Solare.clSolare.E_SERVIZIO.W
                                 q_sol += slr_cl.outW.Q_sol_out_Stagionale / 3.6
                                 q_g += slr_cl.outW.Qgn_out_Stagionale
                                 q_g += slr_cl.outW.Q_sol_st_out_Stagionale / 3.6
-                            Case Archivi.Solare.clSolare.E_SERVIZIO.ENTRAMBI
+                            Case Archivi.Solare.clSolare.E_SERVIZIO.HW
                                 q_sol += slr_cl.outH.Q_sol_out_Stagionale / 3.6
                                 q_sol += slr_cl.outW.Q_sol_out_Stagionale / 3.6
                                 q_g += slr_cl.outH.Qgn_out_Stagionale
@@ -729,7 +729,7 @@ Partial Public Class clStampaL10_sf
                         TipologiaNearby = clCombustibile.E_CATEGORIA.Olio_combustibile
                     Case 4
                         tipologia = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                        TipologiaNearby = clCombustibile.E_CATEGORIA.BioMassaLiquidaGassosa
+                        TipologiaNearby = clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                     Case 5
                         tipologia = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                         TipologiaNearby = clCombustibile.E_CATEGORIA.Biomassa_solida
@@ -738,10 +738,10 @@ Partial Public Class clStampaL10_sf
                         TipologiaNearby = clCombustibile.E_CATEGORIA.Carbone
                     Case 7
                         tipologia = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
-                        TipologiaNearby = clCombustibile.E_CATEGORIA.Elettrico
+                        TipologiaNearby = clCombustibile.E_CATEGORIA.Energia_elettrica
                     Case 8
                         tipologia = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
-                        TipologiaNearby = clCombustibile.E_CATEGORIA.Rifiuti_solidi
+                        TipologiaNearby = clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                     Case 9
                         tipologia = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
                         TipologiaNearby = clCombustibile.E_CATEGORIA.Teleriscaldamento

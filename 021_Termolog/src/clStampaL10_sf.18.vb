@@ -212,21 +212,21 @@ Partial Public Class clStampaL10_sf
             Return False 'sempre altrimenti il template non appare
         End If
         Select Case p_prog.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.Solo_Componenti
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 Return True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Solo_Generatori, clProgetto.E_INTERVENTI_LEGGE90.Strutture_e_Generatori
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore, clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 Return True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Solo_Generatori_A_Condensazione, clProgetto.E_INTERVENTI_LEGGE90.Solo_Generatori_Combinati
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore, clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Componenti_e_Generatori
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                 Return True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Pompa_di_Calore
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return prog.boolIntervento_Coinvolge_Impianto OrElse prog.boolSostituzione_Generatore
-            Case clProgetto.E_INTERVENTI_LEGGE90.Pompa_di_Calore_Combinata
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return prog.boolIntervento_Coinvolge_Impianto OrElse prog.boolSostituzione_Generatore
-            Case clProgetto.E_INTERVENTI_LEGGE90.Solo_Generatori_A_GPL
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return True
-            Case clProgetto.E_INTERVENTI_LEGGE90.Ibrido
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return True
             Case Else
                 Return False
@@ -246,13 +246,13 @@ Partial Public Class clStampaL10_sf
         End If
 
         Select Case p_prog.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.Pompa_di_Calore
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 ' For heat pumps, only the plants under the intervention count when a generator is
                 ' being replaced.
                 Return p_prog.boolSostituzione_Generatore
-            Case clProgetto.E_INTERVENTI_LEGGE90.Pompa_di_Calore_Combinata
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return p_prog.boolSostituzione_Generatore
-            Case clProgetto.E_INTERVENTI_LEGGE90.Ibrido
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                 Return True
             Case Else
                 Return False
@@ -268,7 +268,7 @@ Partial Public Class clStampaL10_sf
             For i = 0 To ScenarioSuperBonus.Sostituzioni.Count - 1
                 With ScenarioSuperBonus.Sostituzioni(i)
 
-                    If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Impianto_termico_remoto Then
+                    If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                         Dim c = p_ed.CentraliTermiche.Find(.GUIDCentraleNuova)
                         If Not IsNothing(c) Then
                             l.Add(.GUIDCentraleNuova)
@@ -306,10 +306,10 @@ Partial Public Class clStampaL10_sf
         Dim l As New List(Of String)
         ' A substitution may carry a solar thermal GUID, a photovoltaic GUID or both; each empty
         ' one is skipped.
-        If p_prog.SuperBonusCertificatore AndAlso ScenarioSuperBonus.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_Termico_E_Fotovoltaico) Then
+        If p_prog.SuperBonusCertificatore AndAlso ScenarioSuperBonus.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO) Then
             For i = 0 To ScenarioSuperBonus.Sostituzioni.Count - 1
                 With ScenarioSuperBonus.Sostituzioni(i)
-                    If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_Termico_E_Fotovoltaico Then
+                    If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                         If Not String.IsNullOrEmpty(.GUIDSolareTermico) Then
                             l.Add(.GUIDSolareTermico)
                         End If
@@ -325,12 +325,12 @@ Partial Public Class clStampaL10_sf
             For Each c In p_ed.Get_SolariTermici_Attivi("STATODIFATTO")
                 ' Only systems whose state is Attivo are listed, even among those returned as
                 ' active.
-                If c.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Attivo Then
+                If c.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Esistente Then
                     l.Add(c.GUID)
                 End If
             Next
             For Each c In p_ed.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
-                If c.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Attivo Then
+                If c.StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Esistente Then
                     l.Add(c.GUID)
                 End If
             Next
@@ -350,10 +350,10 @@ Partial Public Class clStampaL10_sf
 
     Private Function valvoleDiScenario() As clValvoleRegolazione
         On Error Resume Next
-        If p_prog.SuperBonusCertificatore AndAlso ScenarioSuperBonus.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Valvole_e_comando) Then
+        If p_prog.SuperBonusCertificatore AndAlso ScenarioSuperBonus.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE) Then
             For i = 0 To ScenarioSuperBonus.Sostituzioni.Count - 1
                 With ScenarioSuperBonus.Sostituzioni(i)
-                    If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Valvole_e_comando Then
+                    If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE Then
                         ' The test parses as (fileValvoleRegolazione = "") = False, so only a
                         ' non-empty file is loaded; the first matching valve substitution wins and
                         ' any later ones are never read.
@@ -444,12 +444,12 @@ Partial Public Class clStampaL10_sf
         Else
             Dim cert As ElencoStrutturePerVerifica.E_CERTIFICAZIONE
             If p_ed.CENTRALIZZATO_Riscaldamento Then
-                cert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Centralizzato
+                cert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
             Else
-                cert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Singola_Unità_Immobiliare
+                cert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
             End If
 
-            verifiche_STRUTTURE = New ElencoStrutturePerVerifica(cert, GUID_Certificazione, ElencoStrutturePerVerifica.E_COSA_VERIFICO.Verifiche_Legge90, p_ed, p_prog, P_foldertemp)
+            verifiche_STRUTTURE = New ElencoStrutturePerVerifica(cert, GUID_Certificazione, ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, p_ed, p_prog, P_foldertemp)
             ' With no heated or bordering zones loaded, the matching Btrx dictionary is left unset
             ' before preparation.
             If Not ZR Is Nothing Then

@@ -30,18 +30,18 @@ Partial Public Class clStampaL10_sf
         ' other unlisted service matches no case in either branch and the function returns 0.
         Dim CENTRALIZZATO As Boolean = False
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 CENTRALIZZATO = p_ed.CENTRALIZZATO_Riscaldamento
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 CENTRALIZZATO = p_ed.CENTRALIZZATO_ACS
-            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 CENTRALIZZATO = p_ed.CENTRALIZZATO_Raffrescamento
-            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 ' Ventilation and lighting have no central flag of their own and take the heating
                 ' flag. Changing heating to central therefore also moves these two services to the
                 ' central plant's figures.
                 CENTRALIZZATO = p_ed.CENTRALIZZATO_Riscaldamento
-            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 CENTRALIZZATO = p_ed.CENTRALIZZATO_Riscaldamento
         End Select
         ' Read once, apart from the service's own flag. In the per-unit branch it decides how many
@@ -60,18 +60,18 @@ Partial Public Class clStampaL10_sf
                         If Me.Item(ui.GUID) = False Then Continue For
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                Case clDati.E_SINGOLO_SERVIZIO.H
                                     ' Dividing by 3.6 converts MJ to kWh (1 kWh = 3.6 MJ), which
                                     ' matches the kWh unit set after the loop. Example: 360 MJ in
                                     ' a month becomes 100 kWh.
                                     valori(i) += ui.outCG_H_2013.Qel_ScopertoDaCG(i) / 3.6
-                                Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                Case clDati.E_SINGOLO_SERVIZIO.W
                                     valori(i) += ui.outCG_W_2013.Qel_ScopertoDaCG(i) / 3.6
-                                Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                Case clDati.E_SINGOLO_SERVIZIO.C
                                     valori(i) += ui.outCG_C_2013.Qel_ScopertoDaCG(i) / 3.6
-                                Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                Case clDati.E_SINGOLO_SERVIZIO.V
                                     valori(i) += ui.outCG_L_2013.Qel_ScopertoDaCG(i) / 3.6
-                                Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                Case clDati.E_SINGOLO_SERVIZIO.L
                                     valori(i) += ui.outCG_V_2013.Qel_ScopertoDaCG(i) / 3.6
                             End Select
                         Next
@@ -80,19 +80,19 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 ' The central result is assigned, not added. Each month holds
                                 ' exactly one value from the central calculation unit of the
                                 ' service. The unit selection and guidUI play no part in this
                                 ' table, nor in any other central table except grid electricity.
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                         End Select
                     Next
@@ -103,15 +103,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                         End Select
                     Next
@@ -119,15 +119,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
                         End Select
                     Next
@@ -135,15 +135,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                         End Select
                     Next
@@ -151,15 +151,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                         End Select
                     Next
@@ -167,15 +167,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                         End Select
                     Next
@@ -184,15 +184,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
                         End Select
                     Next
@@ -200,15 +200,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                         End Select
                     Next
@@ -216,15 +216,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                         End Select
                     Next
@@ -232,15 +232,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                         End Select
                     Next
@@ -248,15 +248,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
                         End Select
                     Next
@@ -266,15 +266,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
                         End Select
                     Next
@@ -282,15 +282,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
                         End Select
                     Next
@@ -300,15 +300,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
                         End Select
                     Next
@@ -316,15 +316,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
                         End Select
                     Next
@@ -333,15 +333,15 @@ Partial Public Class clStampaL10_sf
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.QR
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                            Case clDati.E_SINGOLO_SERVIZIO.V
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
-                            Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                            Case clDati.E_SINGOLO_SERVIZIO.L
                                 valori(i) = Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
                         End Select
                     Next
@@ -360,20 +360,20 @@ Partial Public Class clStampaL10_sf
                             Dim i As Int16
                             For i = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         ' Same MJ to kWh conversion as in the central branch.
                                         ' Example: 72 MJ becomes 20 kWh. Trasporti only appears
                                         ' here because it never reaches the central branch.
                                         valori(i) += ui.outCG_H_2013.Qel_ScopertoDaCG(i) / 3.6
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.outCG_W_2013.Qel_ScopertoDaCG(i) / 3.6
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.outCG_C_2013.Qel_ScopertoDaCG(i) / 3.6
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.outCG_L_2013.Qel_ScopertoDaCG(i) / 3.6
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.outCG_V_2013.Qel_ScopertoDaCG(i) / 3.6
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.outCG_T_2013.Qel_ScopertoDaCG(i) / 3.6
                                 End Select
                             Next
@@ -392,17 +392,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_GAS_NATURALE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_GAS_NATURALE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_GAS_NATURALE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_GAS_NATURALE(i)
                                 End Select
                             Next
@@ -416,17 +416,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_GASOLIO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_GASOLIO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_GASOLIO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_GASOLIO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_GASOLIO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_GASOLIO(i)
                                 End Select
                             Next
@@ -440,17 +440,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_GPL(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_GPL(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_GPL(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_GPL(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_GPL(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_GPL(i)
                                 End Select
                             Next
@@ -464,17 +464,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                                 End Select
                             Next
@@ -488,17 +488,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                                 End Select
                             Next
@@ -512,17 +512,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_TELERISCALDAMENTO(i)
                                 End Select
                             Next
@@ -536,17 +536,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_CARBONE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_CARBONE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_CARBONE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_CARBONE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_CARBONE(i)
                                 End Select
                             Next
@@ -560,17 +560,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                                 End Select
                             Next
@@ -584,17 +584,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                                 End Select
                             Next
@@ -608,17 +608,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                                 End Select
                             Next
@@ -632,17 +632,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qos_POMPE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qos_POMPE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qos_POMPE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qos_POMPE(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qos_POMPE(i)
                                 End Select
                             Next
@@ -658,17 +658,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Q_sol_out(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Q_sol_out(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Q_sol_out(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Q_sol_out(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Q_sol_out(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Q_sol_out(i)
                                 End Select
                             Next
@@ -682,17 +682,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qp_ren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qp_ren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qp_ren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qp_ren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qp_ren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qp_ren(i)
                                 End Select
                             Next
@@ -705,17 +705,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.Qp_nren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.Qp_nren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.Qp_nren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.Qp_nren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.Qp_nren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.Qp_nren(i)
                                 End Select
                             Next
@@ -728,17 +728,17 @@ Partial Public Class clStampaL10_sf
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         valori(i) += ui.out_UnitaCalcoloH_2013.QpTot(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         valori(i) += ui.out_UnitaCalcoloW_2013.QpTot(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         valori(i) += ui.out_UnitaCalcoloC_2013.QpTot(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         valori(i) += ui.out_UnitaCalcoloL_2013.QpTot(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         valori(i) += ui.out_UnitaCalcoloV_2013.QpTot(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         valori(i) += ui.out_UnitaCalcoloT_2013.QpTot(i)
                                 End Select
                             Next
@@ -760,26 +760,26 @@ Partial Public Class clStampaL10_sf
 
                                 Select Case singoloServizio
 
-                                    Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.H
                                         QpTot(i) += ui.out_UnitaCalcoloH_2013.QpTot(i)
                                         Qp_ren(i) += ui.out_UnitaCalcoloH_2013.Qp_ren(i)
-                                    Case clDati.E_SINGOLO_SERVIZIO.ACS
+                                    Case clDati.E_SINGOLO_SERVIZIO.W
                                         QpTot(i) += ui.out_UnitaCalcoloW_2013.QpTot(i)
                                         Qp_ren(i) += ui.out_UnitaCalcoloW_2013.Qp_ren(i)
 
-                                    Case clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                                    Case clDati.E_SINGOLO_SERVIZIO.C
                                         QpTot(i) += ui.out_UnitaCalcoloC_2013.QpTot(i)
                                         Qp_ren(i) += ui.out_UnitaCalcoloC_2013.Qp_ren(i)
 
-                                    Case clDati.E_SINGOLO_SERVIZIO.Ventilazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.V
                                         QpTot(i) += ui.out_UnitaCalcoloL_2013.QpTot(i)
                                         Qp_ren(i) += ui.out_UnitaCalcoloL_2013.Qp_ren(i)
 
-                                    Case clDati.E_SINGOLO_SERVIZIO.Illuminazione
+                                    Case clDati.E_SINGOLO_SERVIZIO.L
                                         QpTot(i) += ui.out_UnitaCalcoloV_2013.QpTot(i)
                                         Qp_ren(i) += ui.out_UnitaCalcoloV_2013.Qp_ren(i)
 
-                                    Case clDati.E_SINGOLO_SERVIZIO.Trasporti
+                                    Case clDati.E_SINGOLO_SERVIZIO.T
                                         QpTot(i) += ui.out_UnitaCalcoloT_2013.QpTot(i)
                                         Qp_ren(i) += ui.out_UnitaCalcoloT_2013.Qp_ren(i)
 

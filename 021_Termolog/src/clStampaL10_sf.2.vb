@@ -150,7 +150,7 @@ Partial Public Class clStampaL10_sf
             Dim Mag50 As String
             ' "X" is set only for _0A_Ristr_1_liv. Otherwise Nuovacostruzione stays empty,
             ' while its two detail fields print "-".
-            If p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90._0A_Ristr_1_liv Then
+            If p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Then
                 Nuovacostruzione = "X"
                 Ristr1Liv = GetField("AMBINTRISTRIISENZAIMP", dizionario, "-")
                 Mag50 = GetField("AMBINTRISTRIICONIMP", dizionario, "-")
@@ -170,7 +170,7 @@ Partial Public Class clStampaL10_sf
             ' _0D_Amp_Cubat, _0E_Amp_Cubat or _0F_Amp_Volume. The OrElse adds
             ' _20_Opere_correzione_acustica, so those four types mark Amplia and read the six
             ' Amp values.
-            If Not (p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90._0D_Amp_Cubat AndAlso p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90._0E_Amp_Cubat AndAlso p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90._0F_Amp_Volume) OrElse p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90._20_Opere_correzione_acustica Then
+            If Not (p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente AndAlso p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico AndAlso p_prog.TipoIntervento_Legge90 <> Archivi.clProgetto.E_INTERVENTI_LEGGE90.ampliamenti_con_nuovo_volume_climatizzato) OrElse p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi Then
                 Amplia = "X"
                 Amp1 = GetField("AMPADES", dizionario, "-")
                 Amp2 = GetField("AMPMUTDEST", dizionario, "-")
@@ -205,7 +205,7 @@ Partial Public Class clStampaL10_sf
             Dim Ril14 As String
             ' The three requalification types _0G, _0H and _0I mark Ril and fill Ril1 to Ril14
             ' from the dictionary. Every other type prints "-" in all fourteen.
-            If p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90._0G_Ril_invol Or p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90._0H_Ril_non_invol Or p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90._0I_Ril_Parz Then
+            If p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Or p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto Or p_prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello Then
                 Ril = "X"
                 Ril1 = GetField("INTCOP", dizionario, "-")
                 Ril2 = GetField("INTSOSTINFISSI", dizionario, "-")

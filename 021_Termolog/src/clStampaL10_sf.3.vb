@@ -105,10 +105,10 @@ Partial Public Class clStampaL10_sf
             nome_imp = ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, "")
             ' "#,##0.00" follows the current culture, so 1234.5 prints as "1,234.50" or
             ' "1.234,50".
-            ds.Tables("EdificiSeV").Rows.Add({nome_imp, Format(p_ed.Superficie_2013, "#,##0.00"), Format(p_ed.VolumeLordo_H_2013, "#,##0.00"), Format(p_ed.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.PER_ANNO_EDIFICIO, "", p_ed), "#,##0.00")})
+            ds.Tables("EdificiSeV").Rows.Add({nome_imp, Format(p_ed.Superficie_2013, "#,##0.00"), Format(p_ed.VolumeLordo_H_2013, "#,##0.00"), Format(p_ed.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.TUTTO, "", p_ed), "#,##0.00")})
         Else
             nome_imp = ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, UI.GUID)
-            ds.Tables("EdificiSeV").Rows.Add({nome_imp, Format(UI.Superficie_2013, "#,##0.00"), Format(UI.VolumeLordo_H_2013, "#,##0.00"), Format(UI.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.PER_UNITA_IMMOBILIARE, UI.GUID, p_ed), "#,##0.00")})
+            ds.Tables("EdificiSeV").Rows.Add({nome_imp, Format(UI.Superficie_2013, "#,##0.00"), Format(UI.VolumeLordo_H_2013, "#,##0.00"), Format(UI.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(clProprietaProgetto.E_COSA_S_V.UI, UI.GUID, p_ed), "#,##0.00")})
         End If
 
 
@@ -170,11 +170,11 @@ Partial Public Class clStampaL10_sf
             If (UnitàImmobiliari.Count > 0) Then
                 For Each unita As Edificio.UnitàImmobiliare In UnitàImmobiliari
                     Select Case unita.TipoContabilizzazioneH
-                        Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Non_Contabilizzato
+                        Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.NESSUNO
                             sTipoContabilizzazioneH = "Non contabilizzato"
-                        Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Diretto
+                        Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE
                             sTipoContabilizzazioneH = "Diretto"
-                        Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Indiretto
+                        Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI
                             sTipoContabilizzazioneH = "Indiretto"
                     End Select
 
@@ -185,11 +185,11 @@ Partial Public Class clStampaL10_sf
         Else
 
             Select Case UI.TipoContabilizzazioneH
-                Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Non_Contabilizzato
+                Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.NESSUNO
                     sTipoContabilizzazioneH = "Non contabilizzato"
-                Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Diretto
+                Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE
                     sTipoContabilizzazioneH = "Diretto"
-                Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.Indiretto
+                Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI
                     sTipoContabilizzazioneH = "Indiretto"
             End Select
 
@@ -222,10 +222,10 @@ Partial Public Class clStampaL10_sf
                 nome_imp = ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, "")
                 ' The cooling row reuses the heating plant name and the same gross area, paired
                 ' with the cooling volume and cooling net area.
-                ds.Tables("EdificiSeVC").Rows.Add({nome_imp, Format(p_ed.Superficie_2013, "#,##0.00"), Format(p_ed.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.PER_ANNO_EDIFICIO, "", p_ed), "#,##0.00")})
+                ds.Tables("EdificiSeVC").Rows.Add({nome_imp, Format(p_ed.Superficie_2013, "#,##0.00"), Format(p_ed.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.TUTTO, "", p_ed), "#,##0.00")})
             Else
                 nome_imp = ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, UI.GUID)
-                ds.Tables("EdificiSeVC").Rows.Add({nome_imp, Format(UI.Superficie_2013, "#,##0.00"), Format(UI.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.PER_UNITA_IMMOBILIARE, UI.GUID, p_ed), "#,##0.00")})
+                ds.Tables("EdificiSeVC").Rows.Add({nome_imp, Format(UI.Superficie_2013, "#,##0.00"), Format(UI.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(clProprietaProgetto.E_COSA_S_V.UI, UI.GUID, p_ed), "#,##0.00")})
 
             End If
 
@@ -293,11 +293,11 @@ Partial Public Class clStampaL10_sf
                 If (UnitàImmobiliari.Count > 0) Then
                     For Each unita As Edificio.UnitàImmobiliare In UnitàImmobiliari
                         Select Case unita.TipoContabilizzazioneC
-                            Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Non_Contabilizzato
+                            Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NESSUNO
                                 sTipoContabilizzazioneC = "Non contabilizzato"
-                            Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Diretto
+                            Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE
                                 sTipoContabilizzazioneC = "Diretto"
-                            Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Indiretto
+                            Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contabile
                                 sTipoContabilizzazioneC = "Indiretto"
                         End Select
 
@@ -308,11 +308,11 @@ Partial Public Class clStampaL10_sf
             Else
 
                 Select Case UI.TipoContabilizzazioneC
-                    Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Non_Contabilizzato
+                    Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NESSUNO
                         sTipoContabilizzazioneC = "Non contabilizzato"
-                    Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Diretto
+                    Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE
                         sTipoContabilizzazioneC = "Diretto"
-                    Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Indiretto
+                    Case Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contabile
                         sTipoContabilizzazioneC = "Indiretto"
                 End Select
 

@@ -107,7 +107,7 @@ Partial Public Class clStampaL10_sf
             Dim requestValue As clCollezione_ZoneRiscaldate = inv.ZoneRiscaldate_INV
             Dim requestValue_NO_e_SERRE As clCollezione_ZoneConfinanti = inv.ZoneNON_e_SerreSolari_INV
 
-            Dim x1 As New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.LEGGE10, "", ElencoStrutturePerVerifica.E_COSA_VERIFICO.VERIFICA_A_REQUISITI_MINIMI, p_ed, p_prog, P_foldertemp)
+            Dim x1 As New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, "", ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, p_ed, p_prog, P_foldertemp)
             ' Set before PreparaPerVerifica, which runs after the dictionaries are assigned.
             x1.StoCompilandoRelazioneIsolamento = True
 

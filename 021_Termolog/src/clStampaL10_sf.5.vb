@@ -190,7 +190,7 @@ Partial Public Class clStampaL10_sf
 
                         Select Case gen.categoria
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
 
                                 For Each single_COGE In DirectCast(centrale.generatori_XML.Item(i), Archivi.clCogeneratori).Cogeneratori
 
@@ -202,7 +202,7 @@ Partial Public Class clStampaL10_sf
                                     TemplateLavoro_COGE = TemplateLavoro_COGE.Substring(0, TemplateLavoro.Length - 4)
                                     TemplateLavoro_COGE = TemplateLavoro_COGE & "_" & single_COGE.GUID_XML & ".doc"
 
-                                    stampaCap5_COGENERAZIONE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "", risultati_2013, single_COGE, gen_CALCOLO_2013)
+                                    stampaCap5_COGENERAZIONE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.H, "", risultati_2013, single_COGE, gen_CALCOLO_2013)
 
                                     ' The print routines run under On Error Resume Next and report
                                     ' no failure. A file on disk is the only sign that a sheet was
@@ -215,19 +215,9 @@ Partial Public Class clStampaL10_sf
 
                                 Next
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
 
-                                stampaCap5_BIOMASSA(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
-
-                                If File.Exists(TemplateLavoro_COGE) Then
-
-                                    listaFileDocExportGeneratori.Add(TemplateLavoro_COGE)
-
-                                End If
-
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Energia_Elettrica
-
-                                stampaCap5_ELETTRICO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID, False)
+                                stampaCap5_BIOMASSA(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.H, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
 
                                 If File.Exists(TemplateLavoro_COGE) Then
 
@@ -235,9 +225,9 @@ Partial Public Class clStampaL10_sf
 
                                 End If
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas_CombustibiliFossili
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
 
-                                stampaCap5_GASFOSSILE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
+                                stampaCap5_ELETTRICO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.H, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID, False)
 
                                 If File.Exists(TemplateLavoro_COGE) Then
 
@@ -245,7 +235,17 @@ Partial Public Class clStampaL10_sf
 
                                 End If
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_aria_acqua
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
+
+                                stampaCap5_GASFOSSILE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.H, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
+
+                                If File.Exists(TemplateLavoro_COGE) Then
+
+                                    listaFileDocExportGeneratori.Add(TemplateLavoro_COGE)
+
+                                End If
+
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                                 stampaCap5_PDC(TemplateLavoro_COGE, False, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 
@@ -255,7 +255,7 @@ Partial Public Class clStampaL10_sf
 
                                 End If
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_elettrica_acqua
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                 stampaCap5_PDC(TemplateLavoro_COGE, False, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 
@@ -267,7 +267,7 @@ Partial Public Class clStampaL10_sf
 
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
 
-                                stampaCap5_TELERISCALDAMENTO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
+                                stampaCap5_TELERISCALDAMENTO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.H, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 
                                 If File.Exists(TemplateLavoro_COGE) Then
 
@@ -331,9 +331,9 @@ Partial Public Class clStampaL10_sf
 
                             ' After this check, only generators whose Servizio is neither
                             ' Riscaldamento nor ACS reach a sheet in this pass.
-                            If gen.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
+                            If gen.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                                 Continue For
-                            ElseIf gen.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
+                            ElseIf gen.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                 Continue For
                             End If
                             Dim genDB As Archivi.clGeneratore_DB = centrale.generatori_DB.FindByGUID_XML(gen.GUID_XML)
@@ -343,7 +343,7 @@ Partial Public Class clStampaL10_sf
                             TemplateLavoro_COGE = TemplateLavoro_COGE & "_gen_" & gen.GUID_XML & ".doc"
 
                             Select Case gen.categoria
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                                     For Each single_COGE In DirectCast(centrale.generatori_XML.Item(i), Archivi.clCogeneratori).Cogeneratori
 
                                         ' The same reset as in heating: cogenerator units are
@@ -351,7 +351,7 @@ Partial Public Class clStampaL10_sf
                                         TemplateLavoro_COGE = TemplateLavoro_COGE.Substring(0, TemplateLavoro.Length - 4)
                                         TemplateLavoro_COGE = TemplateLavoro_COGE & "_" & single_COGE.GUID_XML & ".doc"
 
-                                        stampaCap5_COGENERAZIONE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.ACS_Industriale, "", risultati_2013, single_COGE, gen_CALCOLO_2013)
+                                        stampaCap5_COGENERAZIONE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.W, "", risultati_2013, single_COGE, gen_CALCOLO_2013)
 
                                         If File.Exists(TemplateLavoro_COGE) Then
 
@@ -361,9 +361,9 @@ Partial Public Class clStampaL10_sf
 
                                     Next
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
 
-                                    stampaCap5_BIOMASSA(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.ACS_Industriale, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
+                                    stampaCap5_BIOMASSA(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.W, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
 
                                     If File.Exists(TemplateLavoro_COGE) Then
 
@@ -371,7 +371,7 @@ Partial Public Class clStampaL10_sf
 
                                     End If
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Energia_Elettrica
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
 
                                     Dim SoloACS As Boolean
                                     ' A Continue For further up has already skipped generators in
@@ -387,7 +387,7 @@ Partial Public Class clStampaL10_sf
 
                                     End If
 
-                                    stampaCap5_ELETTRICO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.ACS_Industriale, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID, SoloACS)
+                                    stampaCap5_ELETTRICO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.W, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID, SoloACS)
 
 
                                     If File.Exists(TemplateLavoro_COGE) Then
@@ -397,9 +397,9 @@ Partial Public Class clStampaL10_sf
                                     End If
 
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas_CombustibiliFossili
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
 
-                                    stampaCap5_GASFOSSILE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.ACS_Industriale, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
+                                    stampaCap5_GASFOSSILE(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.W, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013, centrale.GUID)
 
 
                                     If File.Exists(TemplateLavoro_COGE) Then
@@ -408,7 +408,7 @@ Partial Public Class clStampaL10_sf
 
                                     End If
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_aria_acqua
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                                     stampaCap5_PDC(TemplateLavoro_COGE, True, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 
@@ -418,7 +418,7 @@ Partial Public Class clStampaL10_sf
                                         listaFileDocExportGeneratori.Add(TemplateLavoro_COGE)
 
                                     End If
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_elettrica_acqua
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                     stampaCap5_PDC(TemplateLavoro_COGE, True, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 
@@ -430,7 +430,7 @@ Partial Public Class clStampaL10_sf
 
                                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
 
-                                    stampaCap5_TELERISCALDAMENTO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.ACS_Industriale, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
+                                    stampaCap5_TELERISCALDAMENTO(TemplateLavoro_COGE, clDati.E_SINGOLO_SERVIZIO.W, "", risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 
                                     If File.Exists(TemplateLavoro_COGE) Then
 
@@ -501,7 +501,7 @@ Partial Public Class clStampaL10_sf
                             TemplateLavoro_COGE = TemplateLavoro_COGE & "_gen_" & gen.GUID_XML & ".doc"
 
                             Select Case gen.categoria
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_aria_acqua
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                     ' In cooling, only the two heat pump categories produce a
                                     ' sheet. Other categories are passed over and leave no file.
                                     stampaCap5_PDC_RAFF(TemplateLavoro_COGE, risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
@@ -512,7 +512,7 @@ Partial Public Class clStampaL10_sf
 
                                     End If
 
-                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_elettrica_acqua
+                                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                     stampaCap5_PDC_RAFF(TemplateLavoro_COGE, risultati_2013, centrale.generatori_XML.Item(i), gen_CALCOLO_2013)
 

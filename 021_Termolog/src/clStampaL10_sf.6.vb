@@ -65,20 +65,20 @@ Partial Public Class clStampaL10_sf
         ' Each service reads its own system list, through the system reference stored on the
         ' central plant. A service not listed here leaves Tipologia at its default value.
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Tipologia = p_ed.SistemiImpiantistici_H.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Tipologia = p_ed.SistemiImpiantistici_W.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-            Case clDati.E_SINGOLO_SERVIZIO.FRAIG_ESTATE
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Tipologia = p_ed.SistemiImpiantistici_C.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
         End Select
         ' A system type not listed here leaves the fluid field as an empty string.
         Select Case Tipologia
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua_calda
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                 FluidoTermovettore = "Acqua"
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria_calda
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                 FluidoTermovettore = "Aria"
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Nonvalutato
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                 FluidoTermovettore = "-"
         End Select
 
@@ -133,19 +133,19 @@ Partial Public Class clStampaL10_sf
         Dim FluidoTermovettore As String = String.Empty
         Dim Tipologia As cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Tipologia = p_ed.SistemiImpiantistici_H.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Tipologia = p_ed.SistemiImpiantistici_W.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-            Case clDati.E_SINGOLO_SERVIZIO.FRAIG_ESTATE
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Tipologia = p_ed.SistemiImpiantistici_C.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
         End Select
         Select Case Tipologia
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua_calda
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                 FluidoTermovettore = "Acqua"
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria_calda
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                 FluidoTermovettore = "Aria"
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Nonvalutato
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                 FluidoTermovettore = "-"
         End Select
 
@@ -205,19 +205,19 @@ Partial Public Class clStampaL10_sf
         Dim Tipologia As cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Tipologia = p_ed.SistemiImpiantistici_H.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Tipologia = p_ed.SistemiImpiantistici_W.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-            Case clDati.E_SINGOLO_SERVIZIO.FRAIG_ESTATE
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Tipologia = p_ed.SistemiImpiantistici_C.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
         End Select
         Select Case Tipologia
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua_calda
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                 FluidoTermovettore = "Acqua"
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria_calda
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                 FluidoTermovettore = "Aria"
-            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Nonvalutato
+            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                 FluidoTermovettore = "-"
         End Select
 
@@ -414,10 +414,10 @@ Partial Public Class clStampaL10_sf
         Dim servizioString As String = String.Empty
         ' Service values not listed here leave the usage field empty.
         Select Case PompaC.Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RISCALDAMENTO_AMBIENTI : servizioString = "Riscaldamento"
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_MULTISERVIZIO : servizioString = "Riscaldamento ed acqua calda sanitaria"
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA_ISTANTANEO_ACCUMULO : servizioString = "Acqua calda sanitaria"
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RAFFRECSAMENTO_AMBIENTI : servizioString = "Raffrescamento"
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H : servizioString = "Riscaldamento"
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW : servizioString = "Riscaldamento ed acqua calda sanitaria"
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W : servizioString = "Acqua calda sanitaria"
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C : servizioString = "Raffrescamento"
         End Select
 
         ' Values are positional and must follow the column order above, including the label and
@@ -449,13 +449,13 @@ Partial Public Class clStampaL10_sf
             ' values.
             Select Case PompaC.categoria
 
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.clGeneratore_PompaCalore
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     EER_100 = PompaC.RAFF_EER.Item(0)
                     EER_75 = PompaC.RAFF_EER.Item(1)
                     EER_50 = PompaC.RAFF_EER.Item(2)
                     EER_25 = PompaC.RAFF_EER.Item(3)
 
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.clGeneratore_PompaCalore_Ass_Multiuso
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                     EER_100 = "-"
                     EER_75 = "-"
                     EER_50 = "-"
@@ -480,10 +480,10 @@ Partial Public Class clStampaL10_sf
             GUE = String.Empty
             Select Case PompaC.categoria
 
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.clGeneratore_PompaCalore_Ass_Multiuso
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                     GUE = Format(PompaC.RAFF_GUE, "#,##0.00")
 
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.clGeneratore_PompaCalore
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     GUE = "-"
             End Select
             dst.Tables("cancPDC_Assorbimento").Rows.Add(GUE)

@@ -183,7 +183,7 @@ Partial Public Class clStampaL10_sf
                 ' Both the thermal GUID and the photovoltaic GUID are read only from substitutions
                 ' of type SOLARE_TERMICO. A substitution counts only if its GUID matches an active
                 ' state-of-fact system that serves this UI.
-                If element.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOLARE_TERMICO Then
+                If element.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
 
                     Dim solare As cl_SolareTermico
                     If Not String.IsNullOrEmpty(element.GUIDSolareTermico) Then

@@ -118,19 +118,19 @@ Partial Public Class clStampaL10_sf
                 Dim SolareLetto As cl_SolareTermico = salvataggio.SolariTermici.Find(SolareTermico_jj.GUID)
                 If SolareLetto Is Nothing = False Then
                     Select Case schedanuovaCol.cmbACS_Riscaldamento
-                        Case clSolare.E_SERVIZIO.RISCALDAMENTO
+                        Case clSolare.E_SERVIZIO.H
                             ' Dividing by 3.6 converts MJ to kWh (1 kWh = 3.6 MJ), so 36 MJ
                             ' becomes 10 kWh.
                             Ep_gl_nren += SolareLetto.outH.Q_sol_out_Stagionale / 3.6
                             Ep_gl_tot += SolareLetto.outH.Qgn_out_Stagionale
                             'col stufe
                             Ep_gl_tot += SolareLetto.outH.Q_sol_st_out_Stagionale / 3.6
-                        Case clSolare.E_SERVIZIO.ACQUA_CALDA_SANITARIA
+                        Case clSolare.E_SERVIZIO.W
                             Ep_gl_nren += SolareLetto.outW.Q_sol_out_Stagionale / 3.6
                             Ep_gl_tot += SolareLetto.outW.Qgn_out_Stagionale
                             'col stufe
                             Ep_gl_tot += SolareLetto.outW.Q_sol_st_out_Stagionale / 3.6
-                        Case clSolare.E_SERVIZIO.ENTRAMBI
+                        Case clSolare.E_SERVIZIO.HW
                             Ep_gl_nren += SolareLetto.outH.Q_sol_out_Stagionale / 3.6
                             Ep_gl_nren += SolareLetto.outW.Q_sol_out_Stagionale / 3.6
 
@@ -419,16 +419,16 @@ Partial Public Class clStampaL10_sf
             Dim Schema3Cap6 As String = String.Empty
             ' DM26_6_2015 and any decree not listed leave the intro sentence empty.
             Select Case DecretoTemplate
-                Case clProgetto.eDECRETO.MantovaEdiliziaEnergia,
-                 clProgetto.eDECRETO.Energia10ErrepiuErre,
-                 clProgetto.eDECRETO.LigeriaEpbD_24_settembre_2015
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                 clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX,
+                 clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
                     Schema3Cap6 = "Si è in presenza del caso di cui al comma 1 del punto 5.3 dell’Allegato 1 al decreto sui requisiti minimi di cui all’articolo 4, comma 1 del dlgs 192/2005:"
-                Case clProgetto.eDECRETO.Piacenza2016
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Schema3Cap6 = "Si è in presenza del caso di cui al punto 11.4, punto A dell’allegato alla d.G.r. 272/2016:"
-                Case clProgetto.eDECRETO.DGR3868
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     Schema3Cap6 = "Si è in presenza del caso di cui al punto 8.5 dell’Allegato 1 del decreto attuativo della DGR 3868 del 17.7.2015:"
-                Case clProgetto.eDECRETO.DM26_6_2015
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
             End Select
             Dim Presenza_Comma1_Punto5_3Allegato1 As String = String.Empty
             Dim EseguitaDiagnosiEnergetica As String = String.Empty
@@ -582,25 +582,25 @@ Partial Public Class clStampaL10_sf
             Dim sc2cap65 As String = String.Empty 'comma 3.3 dell’Allegato 1
 
             Select Case DecretoTemplate
-                Case clProgetto.eDECRETO.DGR3868
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     sc2cap61 = "Confronto con i valori limite riportati nella tabella 12  dell'Allegato B  del  decreto attuativo della DGR 3868 del 17.7.2015."
                     sc2cap62 = "Confronto con i valori limite riportati nelle tabelle 13 e 14 dell’Allegato B del decreto attuativo della DGR 3868 del 17.7.2015."
                     sc2cap63 = "Confronto con i valori limite riportati nella tabella 15 dell’Allegato B del decreto attuativo della DGR 3868 del 17.7.2015."
                     sc2cap64 = "Confronto con il valore limite del Fattore di trasmissione solare totale della componente vetrata  esposte nel settore Ovest-Sud-Est presente nella tabella 16 dell’Allegato B del decreto attuativo della DGR 3868 del 17.7.2015"
                     sc2cap65 = "al comma 3.3 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                Case clProgetto.eDECRETO.MantovaEdiliziaEnergia, clProgetto.eDECRETO.Energia10ErrepiuErre, clProgetto.eDECRETO.LigeriaEpbD_24_settembre_2015
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     sc2cap61 = "Confronto con i valori limite riportati nella tabella 1 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
                     sc2cap62 = "Confronto con i valori limite riportati nella tabella 2 e 3 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
                     sc2cap63 = "Confronto con i valori limite riportati nella tabella 4 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
                     sc2cap64 = "Confronto con il Valore Limite del Fattore di trasmissione solare totale della componente vetrata esposte nel settore Ovest-Sud-Est presente nella tabella 5 dell’appendice B all’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
                     sc2cap65 = "al comma 3.3 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                Case clProgetto.eDECRETO.Piacenza2016
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     sc2cap61 = "Confronto con i valori limite riportati nella tabella 16  dell’allegato alla d.G.r. 272/2016"
                     sc2cap62 = "Confronto con i valori limite riportati nelle tabelle 17 e 18  dell’allegato alla d.G.r. 272/2016"
                     sc2cap63 = "Confronto con i valori limite riportati nelle tabella 19  dell’allegato alla d.G.r. 272/2016"
                     sc2cap64 = "Confronto con il Valore Limite del Fattore di trasmissione solare totale della componente vetrata esposte nel settore Ovest-Sud-Est presente nella tabella 20 dell’allegato alla d.G.r. 272/2016"
                     sc2cap65 = "al punto 10.3 dell’allegato alla d.G.r. 272/2016"
-                Case clProgetto.eDECRETO.DM26_6_2015
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
 
             End Select
 
@@ -632,7 +632,7 @@ Partial Public Class clStampaL10_sf
         End If
         ' The generator tables are skipped for replacing a generator in a building without a
         ' heating system, or when there are no boiler or heat-pump checks.
-        If p_prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE_IN_EDIFICIO_NON_DOTATO_DI_IMPIANTO_TERMICO AndAlso (VerificheRendimenti.Count > 0 OrElse VerificheEfficienze.Count > 0) Then
+        If p_prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore AndAlso (VerificheRendimenti.Count > 0 OrElse VerificheEfficienze.Count > 0) Then
             DataSet_sf = New DataSet
             DataSet_sf.Tables.Add("RendimentoGeneratore")
             DataSet_sf.Tables("RendimentoGeneratore").Columns.Add("generatore", GetType(String))
@@ -740,17 +740,17 @@ Partial Public Class clStampaL10_sf
                 Select Case CType(ObjVarificaEfficienza.Tag.Split("|")(0), ClGlobal.E_SERVIZIO)
 
 
-                    Case ClGlobal.E_SERVIZIO.RISCALDAMENTO
+                    Case ClGlobal.E_SERVIZIO.H
                         riscaldamentoValore = ObjVarificaEfficienza.Valore.ToString("N3")
                         riscaldamentoLimite = ObjVarificaEfficienza.Limite.ToString("N3")
                         riscaldamentoVerifica = ObjVarificaEfficienza.Verificato_ToString
 
-                    Case ClGlobal.E_SERVIZIO.ACQUA_CALDA_SANITARIA
+                    Case ClGlobal.E_SERVIZIO.W
                         aCValore = ObjVarificaEfficienza.Valore.ToString("N3")
                         acLimite = ObjVarificaEfficienza.Limite.ToString("N3")
                         acVerifica = ObjVarificaEfficienza.Verificato_ToString
 
-                    Case ClGlobal.E_SERVIZIO.RAFFRESCAMENTO
+                    Case ClGlobal.E_SERVIZIO.C
                         ccValore = ObjVarificaEfficienza.Valore.ToString("N3")
                         ccLimite = ObjVarificaEfficienza.Limite.ToString("N3")
                         ccVerifica = ObjVarificaEfficienza.Verificato_ToString
@@ -977,13 +977,13 @@ Partial Public Class clStampaL10_sf
         If schema = 1 OrElse schema = 2 Then
             Dim sc2cap65 As String = String.Empty 'comma 3.3 dell’Allegato 1
             Select Case DecretoTemplate
-                Case clProgetto.eDECRETO.DGR3868
+                Case clProgetto.eDECRETO.Legge90_LOMBARDIA
                     sc2cap65 = "al comma 3.3 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                Case clProgetto.eDECRETO.MantovaEdiliziaEnergia, clProgetto.eDECRETO.Energia10ErrepiuErre, clProgetto.eDECRETO.LigeriaEpbD_24_settembre_2015
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     sc2cap65 = "al comma 3.3 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
-                Case clProgetto.eDECRETO.Piacenza2016
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     sc2cap65 = "al punto 10.3 dell’allegato alla d.G.r. 272/2016"
-                Case clProgetto.eDECRETO.DM26_6_2015
+                Case clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
 
             End Select
 
@@ -1313,16 +1313,16 @@ Partial Public Class clStampaL10_sf
                         vettore_t = Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
                     Case 1
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
-                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.GPL_GAS_DI_PETROLIO_LIQUEFATTI
+                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.GPL
                     Case 2
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
-                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.GASOLIO_DIESEL
+                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.Gasolio
                     Case 3
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
                         vettore_t = Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                     Case 4
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.LEGNA_Cippato_PEllet
+                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
                     Case 5
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                         vettore_t = Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
@@ -1331,13 +1331,13 @@ Partial Public Class clStampaL10_sf
                         vettore_t = Archivi.clCombustibile.E_CATEGORIA.CARBONE
                     Case 7
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
-                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica_rete
+                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
                     Case 8
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
                         vettore_t = Archivi.clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                     Case 9
                         ParValue_tmp = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
-                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.CALORE_PROVENIENTE_DA_RETE
+                        vettore_t = Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento
 
                 End Select
                 servizio_titouse = clCombustibile.NomeCategoria(vettore_t)
@@ -1346,7 +1346,7 @@ Partial Public Class clStampaL10_sf
                     udm_en_delivered = "kWh"
 
                     ' On this path only the heating service is queried for each carrier.
-                    col_ext_toUsa(0) = risultati_2013.Qdel_i_PerVettore(vettore_t, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+                    col_ext_toUsa(0) = risultati_2013.Qdel_i_PerVettore(vettore_t, clDati.E_SINGOLO_SERVIZIO.H)
 
                     If col_ext_toUsa(0) > 0 Then
                         ' Strings for the regional engine have three parts (name|unit|value). The
@@ -1367,31 +1367,31 @@ Partial Public Class clStampaL10_sf
 
                         Select Case jjk
                             Case 0
-                                serv = clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                                serv = clDati.E_SINGOLO_SERVIZIO.H
                                 sigla = "H"
                                 eliminabile = Not p_prog.EdificioNonDotatoDiImpianto_RISC_2013
                             Case 1
-                                serv = clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                                serv = clDati.E_SINGOLO_SERVIZIO.W
                                 sigla = "W"
                                 eliminabile = Not p_prog.EdificioNonDotatoDiImpianto_ACS_2013
 
                             Case 2
-                                serv = clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                                serv = clDati.E_SINGOLO_SERVIZIO.C
                                 sigla = "C"
                                 eliminabile = Not p_prog.EdificioNonDotatoDiImpianto_RAFF_2013
 
                             Case 3
-                                serv = clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+                                serv = clDati.E_SINGOLO_SERVIZIO.L
                                 sigla = "L"
                                 eliminabile = Not p_prog.EdificioNonDotatoDiImpianto_ILL_2013
 
                             Case 4
-                                serv = clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+                                serv = clDati.E_SINGOLO_SERVIZIO.V
                                 sigla = "V"
                                 eliminabile = Not p_prog.EdificioNonDotatoDiImpianto_VENT_2013
 
                             Case 5
-                                serv = clDati.E_SINGOLO_SERVIZIO.TRASPORTO
+                                serv = clDati.E_SINGOLO_SERVIZIO.T
                                 sigla = "T"
                                 eliminabile = Not p_prog.EdificioNonDotatoDiImpianto_TRA_2013
 

@@ -22,7 +22,7 @@ Partial Public Class clStampaL10_sf
     Dim IstanzaVerificheCENED As VerificheDiLegge.clVerificheLeggeCENED2
     Dim verifiche_STRUTTURE As Archivi.ElencoStrutturePerVerifica
 
-    Property DecretoTemplate As Archivi.clProgetto.eDECRETO = Archivi.clProgetto.eDECRETO.Allegato_1__Paragrafo_9_1_B
+    Property DecretoTemplate As Archivi.clProgetto.eDECRETO = Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
     Property VerificatoCENED2 As Boolean = False
 
     Private ReadOnly Property regioneLombardia As Boolean
@@ -30,7 +30,7 @@ Partial Public Class clStampaL10_sf
             ' Only DGR_3868_15_BURL counts as Lombardy here. Under DGR_6480_del_30_07_2007_BURL
             ' this is False, so the national groups get a row with the two legal strings still
             ' empty.
-            Return DecretoTemplate = Archivi.clProgetto.eDECRETO.DGR_3868_15_BURL
+            Return DecretoTemplate = Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
         End Get
     End Property
 
@@ -139,8 +139,8 @@ Partial Public Class clStampaL10_sf
     ''' </summary>
     Private Function convertiTipologiaErogazioneHminore4(ByVal tipologia As Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4) As String
         Select Case tipologia
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_alta_t,
-                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_bassa_t
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata,
+                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
                 Return "Radiatori"
 
             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
@@ -150,22 +150,22 @@ Partial Public Class clStampaL10_sf
                 Return "Termoconvettori"
 
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_singolo_flusso,
-                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_doppio_flusso
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico,
+                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto
                 Return "Bocchette"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_soffitto_mediante_serpentine,
-                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_soffitto_mediante_striscie_radianti,
-                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_pavimento
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_isolati_annegati_a_pavimento_2012,
+                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_non_isolati_annegati_a_pavimento_2012,
+                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
                 Return "Pannelli radianti"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_soffitto
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto
                 Return "Pannelli a soffitto"
 
             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete
                 Return "Pannelli a parete"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Riscaldatori_ad_infrarossi
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Riscaldatori_ad_infrarossi_2013
                 Return "Riscaldatori ad infrarossi"
 
             Case Else
@@ -179,31 +179,31 @@ Partial Public Class clStampaL10_sf
     ''' </summary>
     Private Function convertiTipologiaErogazioneHmaggiore4(ByVal tipologia As Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4) As String
         Select Case tipologia
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_di_aria_calda
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                 Return "Generatore di aria calda"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                 Return "Aerotermi"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_aria_calda_a_condensazione
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_pensile_a_condensazione
                 Return "Generatore di aria calda a condensazione"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Striscie_radianti
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Striscie_radianti_ad_acqua_a_vapore_a_fuoco_diretto
                 Return "Striscie radianti"
 
             Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Riscaldatori_ad_infrarossi
                 Return "Riscaldatori ad infrarossi"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_soffitto,
-                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato,
+                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                 Return "Pannelli radianti"
 
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Corpi_radianti_ad_alta_temperatura,
-                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Corpi_radianti_a_bassa_temperatura
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013,
+                 Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
                 Return "Radiatori"
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                 Return "Ventilconvettori"
-            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette
+            Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013
                 Return "Bocchette"
             Case Else
                 Return String.Empty
@@ -407,18 +407,18 @@ Partial Public Class clStampaL10_sf
         ' Decrees not listed here leave both legal strings empty. They are printed only in the
         ' national groups further down.
         Select Case Me.DecretoTemplate
-            Case Archivi.clProgetto.eDECRETO.Allegato_1__Paragrafo_9_1_B, Archivi.clProgetto.eDECRETO.Paragrafo_1_4_2_1_2015, Archivi.clProgetto.eDECRETO.Paragrafo_1_4_2_1_2018
+            Case Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                 actual11300_SCHEMA2_1 = "COMMA 1 DELL'ARTICOLO 8 DEL DECRETO LEGISLATIVO 19 AGOSTO 2005, N. 192"
                 actual11300_SCHEMA2_2 = "al paragrafo 1.4.2 dell’Allegato 1 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
 
-            Case Archivi.clProgetto.eDECRETO.PiemonteAllegato_A_all_Allegato_A_DGR_272_016_del_h
+            Case Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                 actual11300_SCHEMA2_1 = "PUNTO 7.1 DELL’ALLEGATO ALLA D.G.R. 272 DEL 26/2/2016"
                 actual11300_SCHEMA2_2 = "al punto 3.2, lettera c) dell’allegato alla d.G.r. 272/2016"
 
-            Case Archivi.clProgetto.eDECRETO.DGR_3868_15_BURL
+            Case Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
                 'Inizializzati con valori di LOMBARDIA (più avanti, in caso di regione LOMBARDIA, non vengono sovrascritti)
 
-            Case Archivi.clProgetto.eDECRETO.DGR_6480_del_30_07_2007_BURL
+            Case Archivi.clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                 'Inizializzati con valori di LOMBARDIA (più avanti, in caso di regione LOMBARDIA, non vengono sovrascritti)
 
         End Select

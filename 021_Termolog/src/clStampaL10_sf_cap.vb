@@ -106,7 +106,7 @@ Partial Public Class clStampaL10_sf
                 For Each UItemp As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                     RC = UItemp.Nome
                     dataSet.Tables("EdificiSeV").Rows.Add(RC,
-                                                          Format(UItemp.Superficie_2013, "#,##0.00"), Format(UItemp.VolumeLordo_H_2013, "#,##0.00"), Format(UItemp.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS_S, UItemp.GUID, p_ed), "#,##0.00"))
+                                                          Format(UItemp.Superficie_2013, "#,##0.00"), Format(UItemp.VolumeLordo_H_2013, "#,##0.00"), Format(UItemp.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.UI, UItemp.GUID, p_ed), "#,##0.00"))
                     vv += 1
                 Next
 
@@ -136,11 +136,11 @@ Partial Public Class clStampaL10_sf
             If (p_ed.CENTRALIZZATO_Riscaldamento) Then
                 RC = TERMOLOG.Archivi.ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, "")
                 dataSet.Tables("EdificiSeV").Rows.Add(RC,
-                                                      Format(p_ed.Superficie_2013, "#,##0.00"), Format(p_ed.VolumeLordo_H_2013, "#,##0.00"), Format(p_ed.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS, "", p_ed), "#,##0.00"))
+                                                      Format(p_ed.Superficie_2013, "#,##0.00"), Format(p_ed.VolumeLordo_H_2013, "#,##0.00"), Format(p_ed.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.TUTTO, "", p_ed), "#,##0.00"))
             Else
                 RC = TERMOLOG.Archivi.ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, UI.GUID)
                 dataSet.Tables("EdificiSeV").Rows.Add(RC,
-                                                      Format(UI.Superficie_2013, "#,##0.00"), Format(UI.VolumeLordo_H_2013, "#,##0.00"), Format(UI.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS_S, UI.GUID, p_ed), "#,##0.00"))
+                                                      Format(UI.Superficie_2013, "#,##0.00"), Format(UI.VolumeLordo_H_2013, "#,##0.00"), Format(UI.SsuV_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_H(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.UI, UI.GUID, p_ed), "#,##0.00"))
             End If
 
         End If
@@ -211,11 +211,11 @@ Partial Public Class clStampaL10_sf
             If (UnitàImmobiliari.Count > 0) Then
                 For Each UI_tmp As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                     Select Case UI_tmp.TipoContabilizzazioneH
-                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.NONCONTABILIZZATO
+                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.NESSUNO
                             str9 = "Non contabilizzato"
-                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.DIRETTO
+                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE
                             str9 = "Diretto"
-                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.INDIRETTO
+                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI
                             str9 = "Indiretto"
                     End Select
                     dataSet.Tables("UnitaContabilizzata").Rows.Add(UI_tmp.Nome, str9)
@@ -223,11 +223,11 @@ Partial Public Class clStampaL10_sf
             End If
         Else
             Select Case UI.TipoContabilizzazioneH
-                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.NONCONTABILIZZATO
+                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.NESSUNO
                     str9 = "Non contabilizzato"
-                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.DIRETTO
+                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE
                     str9 = "Diretto"
-                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.INDIRETTO
+                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_H.RIPARTITORI
                     str9 = "Indiretto"
             End Select
             dataSet.Tables("UnitaContabilizzata").Rows.Add(UI.Nome, str9)
@@ -275,13 +275,13 @@ Partial Public Class clStampaL10_sf
                             ' Zones without cooling add no surface to the cooled area.
                             If Z.RAFFassente Then Continue For
                             Dim S As TERMOLOG.Archivi.Edificio.clSuperficie
-                            S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.ES_RAFF, CStr(Z.id), P_foldertemp, p_prog, Conn)
+                            S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.SingolaZR, CStr(Z.id), P_foldertemp, p_prog, Conn)
                             SLORDAC += S.SuperficieTotale
                         Next
                         SlordaC_TOT += SLORDAC
                         RC = UItemp.Nome
                         dataSet.Tables("EdificiSeVC").Rows.Add(RC,
-                                                                Format(SLORDAC, "#,##0.00"), Format(UItemp.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS_S, UItemp.GUID, p_ed), "#,##0.00"))
+                                                                Format(SLORDAC, "#,##0.00"), Format(UItemp.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.UI, UItemp.GUID, p_ed), "#,##0.00"))
                         v1 += 1
                     Next
 
@@ -302,10 +302,10 @@ Partial Public Class clStampaL10_sf
                     For Each Z As TERMOLOG.Archivi.clProprietaProgetto.TIPO_ZONE In p_prog.IstanzaProprieta.get_gb_Zone_UI(UI.GUID)
                         If Z.RAFFassente Then Continue For
                         Dim S As TERMOLOG.Archivi.Edificio.clSuperficie
-                        S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.ES_RAFF, CStr(Z.id), P_foldertemp, p_prog, Conn)
+                        S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.SingolaZR, CStr(Z.id), P_foldertemp, p_prog, Conn)
                         SLORDAC += S.SuperficieTotale
                     Next
-                    dataSet.Tables("EdificiSeVC").Rows.Add(RC, Format(SLORDAC, "#,##0.00"), Format(UI.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS_S, UI.GUID, p_ed), "#,##0.00"))
+                    dataSet.Tables("EdificiSeVC").Rows.Add(RC, Format(SLORDAC, "#,##0.00"), Format(UI.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.UI, UI.GUID, p_ed), "#,##0.00"))
                 End If
 
             Else
@@ -315,17 +315,17 @@ Partial Public Class clStampaL10_sf
                     If Not p_ed.CENTRALIZZATO_Riscaldamento AndAlso (p_prog.IstanzaProprieta.gb_Zone(Z).GUIDUI_ZR <> UI.GUID) Then Continue For
                     If p_prog.IstanzaProprieta.gb_Zone(Z).RAFFassente Then Continue For
                     Dim S As TERMOLOG.Archivi.Edificio.clSuperficie
-                    S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.ES_RAFF, CStr(p_prog.IstanzaProprieta.gb_Zone(Z).id), P_foldertemp, p_prog, Conn)
+                    S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.SingolaZR, CStr(p_prog.IstanzaProprieta.gb_Zone(Z).id), P_foldertemp, p_prog, Conn)
                     SLORDAC += S.SuperficieTotale
                 Next
                 ' Centralized systems report building volume and a net surface computed with an
                 ' empty GUID. Autonomous systems report the current unit's values.
                 If (p_ed.CENTRALIZZATO_Riscaldamento) Then
                     RC = TERMOLOG.Archivi.ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, "")
-                    dataSet.Tables("EdificiSeVC").Rows.Add(RC, Format(SLORDAC, "#,##0.00"), Format(p_ed.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS, "", p_ed), "#,##0.00"))
+                    dataSet.Tables("EdificiSeVC").Rows.Add(RC, Format(SLORDAC, "#,##0.00"), Format(p_ed.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.TUTTO, "", p_ed), "#,##0.00"))
                 Else
                     RC = TERMOLOG.Archivi.ClGlobal.nome_Impianto_RISCALDAMENTO_2013(p_ed, UI.GUID)
-                    dataSet.Tables("EdificiSeVC").Rows.Add(RC, Format(SLORDAC, "#,##0.00"), Format(UI.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.IS_S, UI.GUID, p_ed), "#,##0.00"))
+                    dataSet.Tables("EdificiSeVC").Rows.Add(RC, Format(SLORDAC, "#,##0.00"), Format(UI.VolumeLordo_C_2013, "#,##0.00"), Format(p_prog.IstanzaProprieta.Calcola_SuperficieNetta_C(TERMOLOG.Archivi.clProprietaProgetto.E_COSA_S_V.UI, UI.GUID, p_ed), "#,##0.00"))
                 End If
 
             End If
@@ -397,12 +397,12 @@ Partial Public Class clStampaL10_sf
             If (UnitàImmobiliari.Count > 0) Then
                 For Each UI_tmp As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                     Select Case UI_tmp.TipoContabilizzazioneC
-                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NONCONTABILIZZATO
+                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NESSUNO
 
                             str10 = "Non contabilizzato"
-                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.DIRETTO
+                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE
                             str10 = "Diretto"
-                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.INDIRETTO
+                        Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contabile
                             str10 = "Indiretto"
                     End Select
                     dataSet.Tables("UnitaContabilizzataC").Rows.Add(UI_tmp.Nome, str10)
@@ -410,12 +410,12 @@ Partial Public Class clStampaL10_sf
             End If
         Else
             Select Case UI.TipoContabilizzazioneC
-                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NONCONTABILIZZATO
+                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NESSUNO
 
                     str10 = "Non contabilizzato"
-                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.DIRETTO
+                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.CONTATORE_CALORE
                     str10 = "Diretto"
-                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.INDIRETTO
+                Case TERMOLOG.Archivi.Contabilizzazione.Appartamento.E_TIPO_CONTABILIZZAZIONE_C.Contabile
                     str10 = "Indiretto"
             End Select
             dataSet.Tables("UnitaContabilizzataC").Rows.Add(UI.Nome, str10)
@@ -530,7 +530,7 @@ Partial Public Class clStampaL10_sf
         If (p_prog.SuperBonusCertificatore) Then
             For i As Integer = 0 To ScenarioSuperBonus.Sostituzioni.Count - 1
                 With ScenarioSuperBonus.Sostituzioni(i)
-                    If (.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOLARO) Then
+                    If (.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO) Then
                         If (Not String.IsNullOrEmpty(.GUIDSolareTermico)) Then
                             GUIDSolariAggiunti.Add(.GUIDSolareTermico)
                         End If
@@ -704,7 +704,7 @@ Partial Public Class clStampaL10_sf
             ' Decrees not listed here, and VENETO_25_GIUGNO_2010_DGR_1496, leave the three texts
             ' empty, so their fields merge as empty.
             Select Case DecretoTemplate
-                Case TERMOLOG.Archivi.clProgetto.eDECRETO.VENETO_22_11_2011, TERMOLOG.Archivi.clProgetto.eDECRETO.CIRCOLARE_11_MAGGIO_2012_VENETO, TERMOLOG.Archivi.clProgetto.eDECRETO.VENETO_4_01_ALLEGATO_A1_GRC_380_24_04_2014
+                Case TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Schema1Cap4_2 = "Utilizzazione di fonti di energia rinnovabili per la copertura dei consumi di calore, di elettricità e per il raffrescamento secondo i principi minimi di integrazione, le modalità e le decorrenze di cui all'allegato 3, del decreto legislativo 3 marzo 2011, n.28 e s.m.i."
                     Schema1Cap4_3 = "Verifiche di cui alla lettera b) del punto 3.3.4 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005"
                     DescPotenzaRinn = "Descrizione e potenza degli impianti alimentati da fonti rinnovabili:" '4.10.4
@@ -712,20 +712,20 @@ Partial Public Class clStampaL10_sf
                     Schema1Cap4 = "Verifiche di cui alla lettera c) del punto 3.3.4 del decreto di cui all’articolo 4, comma 1 del decreto legislativo 192/2005" '4.10.5
 
                 ' This decree sets no text for Schema1Cap4.
-                Case TERMOLOG.Archivi.clProgetto.eDECRETO.VENETO_2018_D_G_R_N_272_15_MARZO_2016
+                Case TERMOLOG.Archivi.clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Schema1Cap4_2 = "Utilizzazione di fonti di energia rinnovabili per la copertura dei consumi di calore, di elettricità e per il raffrescamento secondo i principi minimi di integrazione, le modalità e le decorrenze di cui al punto 9.4 dell’allegato alla d.G.r. 272/2016"
                     Schema1Cap4_3 = "Verifiche di cui al punto 9.3, lettera D. - b) dell’allegato alla d.G.r. 272/2016"
 
                     DescPotenzaRinn = "Descrizione e potenza degli impianti alimentati da fonti rinnovabili:" '4.10.4
 
-                Case TERMOLOG.Archivi.clProgetto.eDECRETO.VENETO_2020_DGR_2357_DECRETO_ATTUATIVO_DELLA_DGR_3868_2015
+                Case TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
                     Schema1Cap4_2 = "Utilizzazione di fonti di energia rinnovabili per la copertura dei consumi di calore, di elettricità e per il raffrescamento  di cui ai punti 6.13 e 6.15 dell’Allegato del decreto attuativo della DGR 3868 del 17.7.2015."
 
                     DescPotenzaRinn = "Descrizione e potenza degli impianti alimentati da fonti rinnovabili (specificare anche le caratteristiche e l’ubicazione  (comune, indirizzo, foglio e particella catastale) di eventuali impianti per cui ci si avvale della possibilità prevista al  punto 2 della DGR 2480 del 18.11.2019), allegando l’atto di assenso del legittimo proprietario o dell’avente titolo"
 
                     Schema1Cap4_3 = "Verifiche di cui al punto 6.16 lettera b) dell’Allegato 1 decreto attuativo della DGR 3868 del 17.7.2015."
                     Schema1Cap4 = "Verifiche di di cui al punto 6.16 lettera c) dell’Allegato 1 del decreto attuativo della DGR 3868 del 17.7.2015." '4.10.5
-                Case TERMOLOG.Archivi.clProgetto.eDECRETO.VENETO_25_GIUGNO_2010_DGR_1496
+                Case TERMOLOG.Archivi.clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
                     'non faccio nulla
             End Select
 

@@ -32,7 +32,7 @@ Public Class clStampaRelazioneModello
     ''' </summary>
     Private ReadOnly Property Involucro As clInvolucro
         Get
-            If istanzaINVOLUCRO Is Nothing Then istanzaINVOLUCRO = mdRisultati11300.CalcolaInvolucro(p_ed.GUID, TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.Progetto, p_ed, p_prog, p_prog.folderTemp)
+            If istanzaINVOLUCRO Is Nothing Then istanzaINVOLUCRO = mdRisultati11300.CalcolaInvolucro(p_ed.GUID, TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, p_ed, p_prog, p_prog.folderTemp)
             Return istanzaINVOLUCRO
         End Get
     End Property
@@ -99,21 +99,21 @@ Public Class clStampaRelazioneModello
                     Case 5
                         ' Indexes 5, 6 and 7 share one method, each passing its own service.
                         ' Each call joins its parts into a file named after that service.
-                        lista.Add(StampaCapitolo5(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento))
+                        lista.Add(StampaCapitolo5(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H))
                         If Not IsNothing(pg) Then
                             pg.Increment(1)
                             pg.Refresh()
                         End If
 
                     Case 6
-                        lista.Add(StampaCapitolo5(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS))
+                        lista.Add(StampaCapitolo5(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W))
                         If Not IsNothing(pg) Then
                             pg.Increment(1)
                             pg.Refresh()
                         End If
 
                     Case 7
-                        lista.Add(StampaCapitolo5(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento))
+                        lista.Add(StampaCapitolo5(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C))
                         If Not IsNothing(pg) Then
                             pg.Increment(1)
                             pg.Refresh()
@@ -499,7 +499,7 @@ Public Class clStampaRelazioneModello
                         ' A true mechanical-ventilation flag prints "Meccanica"; anything else
                         ' prints "Naturale".
                         Meccanica_rs = IIf(zona.collLocali(i).collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento).boolVentilazioneMeccanica = True, "Meccanica", "Naturale")
-                        Meccanica_wc = IIf(zona.collLocali(i).collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ProduzioneAcquaCalda).boolVentilazioneMeccanica = True, "Meccanica", "Naturale")
+                        Meccanica_wc = IIf(zona.collLocali(i).collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento).boolVentilazioneMeccanica = True, "Meccanica", "Naturale")
                         Meccanica_ve = IIf(zona.collLocali(i).collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione).boolVentilazioneMeccanica = True, "Meccanica", "Naturale")
                         ds.Tables("VentLocale").Rows.Add(zona.collLocali(i).Descrizione,
                                                            Meccanica_rs, Meccanica_wc, Meccanica_ve)
@@ -535,7 +535,7 @@ Public Class clStampaRelazioneModello
                     zona.SupLorda.ToString("N1"), zona.SupUtile.ToString("N1"), zona.HMediaLorda.ToString("N2"), zona.HMediaNetta.ToString("N2"), zona.VolumeLordo.ToString("N1"),
                     zona.VolumeNetto.ToString("N1"), zona.Stampa_CapacitaTermicaTabellare_Intonaco(), zona.Stampa_CapacitaTermicaTabellare_Isolamento(),
                     zona.Stampa_CapacitaTermicaTabellare_ParetiEsterne(), zona.Stampa_CapacitaTermicaTabellare_Pavimenti(),
-                    IIf(zona.Classificazione = TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.Residenziale, "Residenziale", ""))
+                    IIf(zona.Classificazione = TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1, "Residenziale", ""))
 
 
 
@@ -617,20 +617,20 @@ Public Class clStampaRelazioneModello
             Classificazione = "-"
             ' The classification code is shown only for adjacent climatised spaces. Every
             ' other kind prints "-".
-            If znr.TipoZNRindex = TERMOLOG.Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Ambienteclimatizzato Then
+            If znr.TipoZNRindex = TERMOLOG.Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
                 Classificazione = TERMOLOG.Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(znr.Classificazione)
             End If
 
             ' Volume and air changes print only for solar greenhouses, or for non-climatised
             ' spaces when the project uses the analytical method. Otherwise they print "-".
             Volume = "-"
-            If znr.EUnaSerraSolare OrElse (znr.TipoZNRindex = TERMOLOG.Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Ambientenonclimatizzato AndAlso
+            If znr.EUnaSerraSolare OrElse (znr.TipoZNRindex = TERMOLOG.Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA AndAlso
                                            p_prog.boolAnalitico_ZoneConfinanti) Then
                 Volume = znr.VolumeNetto.ToString("N2")
             End If
 
             ric = "-"
-            If znr.EUnaSerraSolare OrElse (znr.TipoZNRindex = TERMOLOG.Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Ambientenonclimatizzato AndAlso
+            If znr.EUnaSerraSolare OrElse (znr.TipoZNRindex = TERMOLOG.Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA AndAlso
                                            p_prog.boolAnalitico_ZoneConfinanti) Then
                 ric = znr.RicambiAria.ToString("N2")
             End If
@@ -868,9 +868,9 @@ Public Class clStampaRelazioneModello
         ' Only the three listed services get a title. Any other value leaves the title empty.
         Dim servizio_Stringa As String = ""
         Select Case servizio
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento : servizio_Stringa = "SERVIZIO DI climatizzazione invernale"
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : servizio_Stringa = "SERVIZIO DI produzione acqua calda sanitaria"
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento : servizio_Stringa = "SERVIZIO DI climatizzazione estiva"
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : servizio_Stringa = "SERVIZIO DI climatizzazione invernale"
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : servizio_Stringa = "SERVIZIO DI produzione acqua calda sanitaria"
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : servizio_Stringa = "SERVIZIO DI climatizzazione estiva"
         End Select
         ds.Tables("Qualeservizio").Rows.Add(servizio_Stringa)
 
@@ -928,7 +928,7 @@ Public Class clStampaRelazioneModello
             Dim lista As New List(Of String)
 
             Select Case servizio
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             For Each Ram As TERMOLOG.Archivi.cl_Ramificazione_H In ZR.Get_Ramificazioni_H_Attive("STATODIFATTO")
@@ -963,7 +963,7 @@ Public Class clStampaRelazioneModello
                         End If
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             ' Zones without hot water, or without cooling for the cooling
@@ -994,7 +994,7 @@ Public Class clStampaRelazioneModello
                             Continue For
                         End If
                     Next
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If Not ZR.boolRaffrescamentoPresente Then Continue For
@@ -1057,7 +1057,7 @@ Public Class clStampaRelazioneModello
             ' unit gives its own row.
             Dim lista1 As New List(Of String)
             Select Case servizio
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             For Each Ram As TERMOLOG.Archivi.cl_Ramificazione_H In ZR.Get_Ramificazioni_H_Attive("STATODIFATTO")
@@ -1068,7 +1068,7 @@ Public Class clStampaRelazioneModello
                         End If
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If ZR.boolACSassente Then Continue For
@@ -1082,7 +1082,7 @@ Public Class clStampaRelazioneModello
                             Continue For
                         End If
                     Next
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If Not ZR.boolRaffrescamentoPresente Then Continue For
@@ -1125,7 +1125,7 @@ Public Class clStampaRelazioneModello
 
             Dim listaG1 As New List(Of String)
             Select Case servizio
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             For Each Ram As TERMOLOG.Archivi.cl_Ramificazione_H In ZR.Get_Ramificazioni_H_Attive("STATODIFATTO")
@@ -1143,7 +1143,7 @@ Public Class clStampaRelazioneModello
                         End If
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If ZR.boolACSassente Then Continue For
@@ -1160,7 +1160,7 @@ Public Class clStampaRelazioneModello
                             Continue For
                         End If
                     Next
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If Not ZR.boolRaffrescamentoPresente Then Continue For
@@ -1205,7 +1205,7 @@ Public Class clStampaRelazioneModello
             Dim listaID As New List(Of String)
             Dim lista3 As New List(Of String)
             Select Case servizio
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             For Each Ram As TERMOLOG.Archivi.cl_Ramificazione_H In ZR.Get_Ramificazioni_H_Attive("STATODIFATTO")
@@ -1236,17 +1236,17 @@ Public Class clStampaRelazioneModello
                                 ' Secondary and terziario pipes are listed for every
                                 ' ramification, with no dedup. The utenza ones print "-" for
                                 ' U.
-                                For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, ZR.Id, Ram.GUID)
+                                For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, ZR.Id, Ram.GUID)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Utenza]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|-")
                                 Next
 
-                                For Each item In p_ed.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, ZR.Id, Ram.GUID)
+                                For Each item In p_ed.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, ZR.Id, Ram.GUID)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Terziario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|" & item.OUT.U(0).ToString("N3"))
 
 
                                 Next
 
-                                For Each item In p_ed.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.Riscaldamento, ZR.Id, Ram.GUID, False)
+                                For Each item In p_ed.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, ZR.Id, Ram.GUID, False)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Secondario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(item.Disposizione) & "|" & item.U.ToString("N3"))
                                 Next
                             Next
@@ -1255,7 +1255,7 @@ Public Class clStampaRelazioneModello
                         End If
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If ZR.boolACSassente Then Continue For
@@ -1273,12 +1273,12 @@ Public Class clStampaRelazioneModello
                                     Next
                                 End If
 
-                                For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.ACS, ZR.Id, Ram.GUID)
+                                For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.W, ZR.Id, Ram.GUID)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Utenza]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|-")
 
                                 Next
 
-                                For Each item In p_ed.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.ACS, ZR.Id, Ram.GUID)
+                                For Each item In p_ed.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.W, ZR.Id, Ram.GUID)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Terziario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|" & item.OUT.U(0).ToString("N3"))
 
                                 Next
@@ -1289,7 +1289,7 @@ Public Class clStampaRelazioneModello
                         End If
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If Not ZR.boolRaffrescamentoPresente Then Continue For
@@ -1310,15 +1310,15 @@ Public Class clStampaRelazioneModello
                                     Next
                                 End If
 
-                                For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, ZR.Id, Ram.GUID)
+                                For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ram.GUID)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Utenza]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|-")
                                 Next
 
-                                For Each item In p_ed.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, ZR.Id, Ram.GUID)
+                                For Each item In p_ed.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ram.GUID)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Terziario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|" & item.OUT.U(0).ToString("N3"))
                                 Next
 
-                                For Each item In p_ed.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.Raffrescamento, ZR.Id, Ram.GUID, False)
+                                For Each item In p_ed.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ram.GUID, False)
                                     lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Secondario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(item.Disposizione) & "|" & item.U.ToString("N3"))
                                 Next
                             Next
@@ -1356,7 +1356,7 @@ Public Class clStampaRelazioneModello
             Dim lista4 As New List(Of String)
 
             Select Case servizio
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             For Each Ram As TERMOLOG.Archivi.cl_Ramificazione_H In ZR.Get_Ramificazioni_H_Attive("STATODIFATTO")
@@ -1366,7 +1366,7 @@ Public Class clStampaRelazioneModello
                                 listaID_GEN.Add(Ram.GUID_SI)
 
 
-                                For Each Ac In p_ed.Get_Accumuli_di_SistemaImpiantistico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Ram.GUID_SI, "STATODIFATTO")
+                                For Each Ac In p_ed.Get_Accumuli_di_SistemaImpiantistico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H, Ram.GUID_SI, "STATODIFATTO")
                                     lista4.Add(Ac.Nome & "|" & Ac.VolumeAccumulo.ToString("N1") & "|" & TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(Ac.Ubicazione_2013) & "|" & Ac.Kboll.ToString("N2"))
 
                                 Next
@@ -1375,7 +1375,7 @@ Public Class clStampaRelazioneModello
                             Continue For
                         End If
                     Next
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If ZR.boolACSassente Then Continue For
@@ -1384,7 +1384,7 @@ Public Class clStampaRelazioneModello
                                 If listaID_GEN.Contains(Ram.GUID_SI) Then Continue For
                                 listaID_GEN.Add(Ram.GUID_SI)
 
-                                For Each Ac In p_ed.Get_Accumuli_di_SistemaImpiantistico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, Ram.GUID_SI, "STATODIFATTO")
+                                For Each Ac In p_ed.Get_Accumuli_di_SistemaImpiantistico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W, Ram.GUID_SI, "STATODIFATTO")
                                     lista4.Add(Ac.Nome & "|" & Ac.VolumeAccumulo.ToString("N1") & "|" & TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(Ac.Ubicazione_2013) & "|" & Ac.Kboll.ToString("N2"))
 
                                 Next
@@ -1393,7 +1393,7 @@ Public Class clStampaRelazioneModello
                             Continue For
                         End If
                     Next
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     For Each ZR As TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                         If ZR.GUID_UI = p_ed.UnitàImmobiliari(n).GUID Then
                             If Not ZR.boolRaffrescamentoPresente Then Continue For
@@ -1402,7 +1402,7 @@ Public Class clStampaRelazioneModello
                                 If listaID_GEN.Contains(Ram.GUID_SI) Then Continue For
                                 listaID_GEN.Add(Ram.GUID_SI)
 
-                                For Each Ac In p_ed.Get_Accumuli_di_SistemaImpiantistico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Ram.GUID_SI, "STATODIFATTO")
+                                For Each Ac In p_ed.Get_Accumuli_di_SistemaImpiantistico(TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C, Ram.GUID_SI, "STATODIFATTO")
                                     lista4.Add(Ac.Nome & "|" & Ac.VolumeAccumulo.ToString("N1") & "|" & TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(Ac.Ubicazione_2013) & "|" & Ac.Kboll.ToString("N2"))
                                 Next
                             Next
@@ -1630,7 +1630,7 @@ Public Class clStampaRelazioneModello
                     For i As Integer = 0 To ZR.collLocali.Count - 1
                         With ZR.collLocali(i)
                             VentRS = .collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento).Waux.ToString("N2")
-                            VentWC = .collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ProduzioneAcquaCalda).Waux.ToString("N2")
+                            VentWC = .collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento).Waux.ToString("N2")
                             VentVE = .collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione).Waux.ToString("N2")
 
                             ds.Tables("Ventil_Zona").Rows.Add(ZR.Descrizione & " - " & .Descrizione, VentRS, VentWC, VentVE)
@@ -1945,7 +1945,7 @@ Public Class clStampaRelazioneModello
             ds.Tables("trasporto").Rows.Add(
                           p_ed.Trasporto_ScaleMobili(c).l.ToString("N2"),
                           p_ed.Trasporto_ScaleMobili(c).h.ToString("N2"),
-                          IIf(p_ed.Trasporto_ScaleMobili(c).Tipologia = TERMOLOG.Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SP, "-", p_ed.Trasporto_ScaleMobili(c).alfa.ToString("N1")),
+                          IIf(p_ed.Trasporto_ScaleMobili(c).Tipologia = TERMOLOG.Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, "-", p_ed.Trasporto_ScaleMobili(c).alfa.ToString("N1")),
                           p_ed.Trasporto_ScaleMobili(c).N.ToString("N2"),
                           p_ed.Trasporto_ScaleMobili(c).tempoAttesa.ToString("N2"),
                           p_ed.Trasporto_ScaleMobili(c).tAutod.ToString("N2"),

@@ -103,7 +103,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         On Error Resume Next
         Dim testo As String = ""
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.serv_H
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Select Case qualeTabella
                     Case E_TABELLA.Producibilita_InSitu_SommaServizi_Sol, E_TABELLA.Producibilita_InSitu_SommaServizi_Pompe
                         testo = "H+W"
@@ -117,15 +117,15 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                     Case Else
                         testo = "H"
                 End Select
-            Case clDati.E_SINGOLO_SERVIZIO.serv_W
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 testo = "W"
-            Case clDati.E_SINGOLO_SERVIZIO.serv_C
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 testo = "C"
-            Case clDati.E_SINGOLO_SERVIZIO.serv_L
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 testo = "L"
-            Case clDati.E_SINGOLO_SERVIZIO.serv_V
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 testo = "V"
-            Case clDati.E_SINGOLO_SERVIZIO.serv_T
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 testo = "T"
         End Select
         Return testo
@@ -165,20 +165,20 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         Dim sommaServizi_V(11) As Double
         Dim sommaServizi_T(11) As Double
 
-        Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_CG_H, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_H, Nothing)
-        Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_W, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_W, Nothing)
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_C, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_C, Nothing)
+        Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_CG_H, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.H, Nothing)
+        Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_W, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.W, Nothing)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_C, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.C, Nothing)
         ' L, V and T are only added for photovoltaic and cogeneration, matching the label from
         ' StringaSingoloServizio.
         If qualeTabella = E_TABELLA.Producibilita_InSitu_SommaServizi_Phv Then
-            If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_L, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_L, Nothing)
-            If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_V, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_V, Nothing)
-            If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_T, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_T, Nothing)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_L, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.L, Nothing)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_V, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.V, Nothing)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_T, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.T, Nothing)
         End If
         If qualeTabella = E_TABELLA.Producibilita_InSitu_SommaServizi_CG Then
-            If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_L, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_L, Nothing)
-            If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_V, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_V, Nothing)
-            If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_T, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.serv_T, Nothing)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_L, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.L, Nothing)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_V, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.V, Nothing)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Call SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, sommaServizi_T, tabellaPerServizio, clDati.E_SINGOLO_SERVIZIO.T, Nothing)
         End If
         ' Cleared first so that a sum step that fails under On Error leaves 0 rather than a value
         ' from the previous table.
@@ -200,7 +200,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
             End If
         Next
         ' serv_H makes the service column show the combined label, such as "H+W+C".
-        Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_H)
+        Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.H)
         Call rigaVuota()
     End Sub
 
@@ -231,31 +231,31 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                     Testo_Combustibile = generatore_XML.Combustibile
 
                     Select Case CT.Servizio
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                             If primo = False Then Testo_Riga = ""
-                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_H, False)
-                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_H)
+                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.H, False)
+                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.H)
                             If primo = True Then primo = False
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             If primo = False Then Testo_Riga = ""
-                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_W, False)
-                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_W)
+                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.W, False)
+                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.W)
                             If primo = True Then primo = False
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                             If primo = False Then Testo_Riga = ""
-                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_C, False)
-                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_C)
+                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.C, False)
+                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.C)
                             If primo = True Then primo = False
                         ' A combined central produces two rows, H then W, under the same generator
                         ' name.
-                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.combinata_Riscald_ACS
+                        Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             If primo = False Then Testo_Riga = ""
-                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_H, False)
-                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_H)
+                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.H, False)
+                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.H)
                             If primo = True Then primo = False
                             If primo = False Then Testo_Riga = ""
-                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_W, False)
-                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_W)
+                            Call SettaValoreOutput_PerGeneratorePerServizio(generatore_XML, generatore_CALCOLO, qualeTabella, clDati.E_SINGOLO_SERVIZIO.W, False)
+                            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.W)
                             If primo = True Then primo = False
                     End Select
                     Call rigaVuota()
@@ -282,18 +282,18 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         Dim xmlUI As New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "", tempCosCalcolare, False)
         xmlUI.CaricaDaXML()
 
-        Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.serv_H)
+        Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.H)
 
         ' The unit name appears only on the first row, and the following rows leave it blank.
         Testo_Riga = ""
-        Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.serv_W)
+        Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.W)
 
-        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.serv_C)
+        If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.C)
 
         If Aggiungi_L_V_T() Then
-            If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.serv_L)
-            If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.serv_V)
-            If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.serv_T)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.L)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.V)
+            If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then Call Tabella_Riga_PerServizio_SingolaUI(xmlUI, clDati.E_SINGOLO_SERVIZIO.T)
         End If
 
         xmlUI = Nothing
@@ -319,32 +319,32 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                 ' Ep,nd is per square metre, so the suffix is appended after Setta_Um has run.
                 Testo_Um &= "/m²"
         End Select
-        Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_H, CalcoloOrario)
-        Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_H)
+        Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.H, CalcoloOrario)
+        Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.H)
 
         Testo_Riga = ""
-        Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_W, CalcoloOrario)
-        Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_W)
+        Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.W, CalcoloOrario)
+        Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.W)
 
         If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then
-            Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_C, CalcoloOrario)
-            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_C)
+            Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.C, CalcoloOrario)
+            Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.C)
         End If
 
         ' L, V and T rows are added only when Aggiungi_L_V_T allows it, and then only for systems
         ' the building has.
         If Aggiungi_L_V_T() Then
             If progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False Then
-                Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_L, CalcoloOrario)
-                Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_L)
+                Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.L, CalcoloOrario)
+                Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.L)
             End If
             If progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False Then
-                Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_V, CalcoloOrario)
-                Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_V)
+                Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.V, CalcoloOrario)
+                Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.V)
             End If
             If progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False Then
-                Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.serv_T, CalcoloOrario)
-                Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.serv_T)
+                Call SettaValoreOutput_PerServizio(dettagliInvolucro, coeff_Um, Valore, qualeTabella, clDati.E_SINGOLO_SERVIZIO.T, CalcoloOrario)
+                Call Tabella_Riga_PerServizio(clDati.E_SINGOLO_SERVIZIO.T)
             End If
         End If
 

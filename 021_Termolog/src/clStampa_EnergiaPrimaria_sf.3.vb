@@ -157,12 +157,12 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         Dim ElettricoOElettro As Boolean = False
         ' For heat pumps, the stored generator is loaded to see whether it is electric. Electric
         ' radiators always count as electric.
-        If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE_a_compressione_comando_elettrico Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE_ad_assorbimento Then
-            With New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE_a_compressione_comando_elettrico, gen_XML.Servizio)
+        If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
+            With New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
                 .CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                 ElettricoOElettro = .PompaElettrica
             End With
-        ElseIf gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE._5_Radiatori_elettrici Then
+        ElseIf gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
             ElettricoOElettro = True
         End If
         ' OUT stays Nothing for services other than H, W and C. Its reads then fail and are

@@ -1019,10 +1019,10 @@ faiCaseRisorseNaturaliPreleveteNearby:
                     Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.CARBONE, kcal, String.Empty, costo, um, 0, False, 0)
 
                 Case E_TABELLA.Costo_BIOMASSA_LIQUIDA_GASSOSA
-                    Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA, kcal, String.Empty, costo, um, 0, False, 0)
+                    Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, kcal, String.Empty, costo, um, 0, False, 0)
 
                 Case E_TABELLA.Costo_Energia_elettrica_rete
-                    Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA_RETE, kcal, String.Empty, costo, um, 0, False, 0)
+                    Archivi.clCombustibile.informazioniCategoria(Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, kcal, String.Empty, costo, um, 0, False, 0)
                     ' Grid electricity needs no conversion, so the divisor is forced to 1 whatever
                     ' the lookup set. Consumption then equals the energy, and cost is energy times
                     ' costo, e.g. 200 × 0.25 = 50.

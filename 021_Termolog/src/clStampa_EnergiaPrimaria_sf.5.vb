@@ -222,13 +222,13 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         MostraTabella = False
 
         'Solo se c'è un qualche valore
-        SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.Riscaldamento, Nothing)
+        SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.H, Nothing)
         If Me.ValoreStagionale > 0 Then
             MostraTabella = True
             GoTo Return1
         End If
 
-        SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.AcquaCalda, Nothing)
+        SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.W, Nothing)
         If Me.ValoreStagionale > 0 Then
             MostraTabella = True
             GoTo Return1
@@ -237,7 +237,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         ' Cooling, lighting, ventilation and transport are checked only when the project does not
         ' flag the building as lacking that plant. Heating and hot water are always checked.
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.Raffrescamento, Nothing)
+            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.C, Nothing)
             If Me.ValoreStagionale > 0 Then
                 MostraTabella = True
                 GoTo Return1
@@ -245,7 +245,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         End If
 
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 Then
-            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.Illuminazione, Nothing)
+            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.L, Nothing)
             If Me.ValoreStagionale > 0 Then
                 MostraTabella = True
                 GoTo Return1
@@ -253,7 +253,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         End If
 
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 Then
-            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.Ventilazione, Nothing)
+            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.V, Nothing)
             If Me.ValoreStagionale > 0 Then
                 MostraTabella = True
                 GoTo Return1
@@ -262,7 +262,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
 
         ' This is the last service, so the result falls through to Return1 without a jump.
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then
-            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.Trasporto, Nothing)
+            SettaValoreOutput_PerServizio(dettagliImpianto, coeff_Um, Valore, qualeTabella, E_SINGOLO_SERVIZIO.T, Nothing)
             If Me.ValoreStagionale > 0 Then
                 MostraTabella = True
             End If

@@ -486,7 +486,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
 
         Select Case singoloServizio
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Sue_riscaldamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 ' Each value is scaled by coeff_Um before formatting and printed with two
                 ' decimals.
                 GestoreSyncfusion.scriviCella(row, (risultatiUI.Qp_H_ren * coeff_Um).ToString("N2"), dimensioneFont, 40, ,
@@ -501,7 +501,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                 ' coeff_Um cancels out. Example: Ep_H_ren 30 and Ep_H_tot 120 give 25.
                 EpRinnovabile = risultatiUI.Ep_H_ren * coeff_Um / (risultatiUI.Ep_H_tot * coeff_Um) * 100
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Acs
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 GestoreSyncfusion.scriviCella(row, (risultatiUI.Qp_W_ren * coeff_Um).ToString("N2"), dimensioneFont, 40, ,
                              Syncfusion.DocIO.DLS.HorizontalAlignment.Right)
 
@@ -512,7 +512,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                              Syncfusion.DocIO.DLS.HorizontalAlignment.Right)
                 EpRinnovabile = risultatiUI.Ep_W_ren * coeff_Um / (risultatiUI.Ep_W_tot * coeff_Um) * 100
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Sue_raffrescamento
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 GestoreSyncfusion.scriviCella(row, (risultatiUI.Qp_C_ren * coeff_Um).ToString("N2"), dimensioneFont, 40, ,
                              Syncfusion.DocIO.DLS.HorizontalAlignment.Right)
 
@@ -524,7 +524,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
 
                 EpRinnovabile = risultatiUI.Ep_C_ren * coeff_Um / (risultatiUI.Ep_C_tot * coeff_Um) * 100
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Ill
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L
                 GestoreSyncfusion.scriviCella(row, (risultatiUI.Qp_L_ren * coeff_Um).ToString("N2"), dimensioneFont, 40, ,
                             Syncfusion.DocIO.DLS.HorizontalAlignment.Right)
 
@@ -536,7 +536,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
 
                 EpRinnovabile = risultatiUI.Ep_L_ren * coeff_Um / (risultatiUI.Ep_L_tot * coeff_Um) * 100
 
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Ven
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V
                 GestoreSyncfusion.scriviCella(row, (risultatiUI.Qp_V_ren * coeff_Um).ToString("N2"), dimensioneFont, 40, ,
                            Syncfusion.DocIO.DLS.HorizontalAlignment.Right)
 
@@ -547,7 +547,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                              Syncfusion.DocIO.DLS.HorizontalAlignment.Right)
 
                 EpRinnovabile = risultatiUI.Ep_V_ren * coeff_Um / (risultatiUI.Ep_V_tot * coeff_Um) * 100
-            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Tra
+            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T
 
                 GestoreSyncfusion.scriviCella(row, (risultatiUI.Qp_T_ren * coeff_Um).ToString("N2"), dimensioneFont, 40, ,
                            Syncfusion.DocIO.DLS.HorizontalAlignment.Right)

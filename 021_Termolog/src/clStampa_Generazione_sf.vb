@@ -165,7 +165,7 @@ Public Class clStampa_Generazione_sf
                 Dim stampaPompa As Boolean = legge90_lombardia
                 Dim stampaElettrica As Boolean = False
 
-                If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico OrElse gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Then
+                If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Then
 
                     If gen_xml.Serve_H OrElse gen_xml.Serve_W Then
                         ' Generators are keyed by name, so only the first pump with a given name
@@ -217,7 +217,7 @@ Public Class clStampa_Generazione_sf
                     Tabella_IndiceSPF(gen_CALCOLO, stampaElettrica)
                 End If
 
-                If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa Then
+                If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                     ' Find may return Nothing. Tabella_RiduzioneBiomassa then uses the generator's
                     ' own reduction factor.
                     Tabella_RiduzioneBiomassa(gen_xml, DettagliImpianto.SistemiImpiantistici_H.Find(ct.GUID_SI_H))
@@ -226,18 +226,18 @@ Public Class clStampa_Generazione_sf
                 ' A generator serving several services gets one headed table per service, in the
                 ' order heating, hot water, cooling.
                 If gen_xml.Serve_H Then
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H)
-                    Tabella_Generazione_PerServizio(gen_xml, clDati.E_SINGOLO_SERVIZIO.Globale_H, gen_CALCOLO)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.H)
+                    Tabella_Generazione_PerServizio(gen_xml, clDati.E_SINGOLO_SERVIZIO.H, gen_CALCOLO)
                     rigaVuota()
                 End If
                 If gen_xml.Serve_W Then
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_W)
-                    Tabella_Generazione_PerServizio(gen_xml, clDati.E_SINGOLO_SERVIZIO.Globale_W, gen_CALCOLO)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.W)
+                    Tabella_Generazione_PerServizio(gen_xml, clDati.E_SINGOLO_SERVIZIO.W, gen_CALCOLO)
                     rigaVuota()
                 End If
                 If gen_xml.Serve_C Then
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_C)
-                    Tabella_Generazione_PerServizio(gen_xml, clDati.E_SINGOLO_SERVIZIO.Globale_C, gen_CALCOLO)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.C)
+                    Tabella_Generazione_PerServizio(gen_xml, clDati.E_SINGOLO_SERVIZIO.C, gen_CALCOLO)
                     rigaVuota()
                 End If
 
@@ -284,12 +284,12 @@ Public Class clStampa_Generazione_sf
                 If uta.Serve_H Then
                     TitoloTabella(My.Resources.RECUPERATORE_DI_CALORE)
                     rigaVuotaPiccola()
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.H)
                     Tabella_UTA_H_RecuperatoreCalore(uta)
                     rigaVuota()
                     TitoloTabella(My.Resources.FABBISOGNO_DELLA_BATTERIA)
                     rigaVuotaPiccola()
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.H)
                     Tabella_UTA_H_FabbisognoBatteria(uta)
                     rigaVuota()
                 End If
@@ -297,7 +297,7 @@ Public Class clStampa_Generazione_sf
                 If uta.Serve_C Then
                     ' Unlike the heating tables, the cooling table has no title row above its
                     ' header.
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_C)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.C)
                     CreazioneTabelle_UTA_C(uta)
                     rigaVuota()
                 End If
@@ -307,17 +307,17 @@ Public Class clStampa_Generazione_sf
                     TitoloTabella(My.Resources.VENTILATORE_DI_MANDATA)
                     rigaVuotaPiccola()
                     If uta.Serve_H Then
-                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.Globale_H, True)
+                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.H, True)
                         rigaVuota()
-                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H)
-                        Tabella_UTA_Ventilatori_Mandata(uta, clDati.E_SINGOLO_SERVIZIO.Globale_H)
+                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.H)
+                        Tabella_UTA_Ventilatori_Mandata(uta, clDati.E_SINGOLO_SERVIZIO.H)
                         rigaVuota()
                     End If
                     If uta.Serve_C Then
-                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.Globale_C, True)
+                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.C, True)
                         rigaVuota()
-                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_C)
-                        Tabella_UTA_Ventilatori_Mandata(uta, clDati.E_SINGOLO_SERVIZIO.Globale_C)
+                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.C)
+                        Tabella_UTA_Ventilatori_Mandata(uta, clDati.E_SINGOLO_SERVIZIO.C)
                         rigaVuota()
                     End If
                 End If
@@ -326,17 +326,17 @@ Public Class clStampa_Generazione_sf
                     TitoloTabella(My.Resources.VENTILATORE_DI_RIPRESA)
                     rigaVuotaPiccola()
                     If uta.Serve_H Then
-                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.Globale_H, False)
+                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.H, False)
                         rigaVuota()
-                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H)
-                        Tabella_UTA_Ventilatori_Ripresa(uta, clDati.E_SINGOLO_SERVIZIO.Globale_H)
+                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.H)
+                        Tabella_UTA_Ventilatori_Ripresa(uta, clDati.E_SINGOLO_SERVIZIO.H)
                         rigaVuota()
                     End If
                     If uta.Serve_C Then
-                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.Globale_C, False)
+                        Tabella_UTA_1Colonna(uta, clDati.E_SINGOLO_SERVIZIO.C, False)
                         rigaVuota()
-                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_C)
-                        Tabella_UTA_Ventilatori_Ripresa(uta, clDati.E_SINGOLO_SERVIZIO.Globale_C)
+                        Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.C)
+                        Tabella_UTA_Ventilatori_Ripresa(uta, clDati.E_SINGOLO_SERVIZIO.C)
                         rigaVuota()
                     End If
                 End If
@@ -429,7 +429,7 @@ Public Class clStampa_Generazione_sf
             If bin Is Nothing Then Exit Sub
 
 
-            Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H_ACS)
+            Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Totale)
 
             ' In Lombardia mode, each bin array is indexed (month, quantity). Its columns are: 0
             ' tbin, 1 θc, 2 θh, 3 η, 4 COP, 5 and 6 Qout H and W, 7 and 8 FC H and W, 9 and 10
@@ -503,7 +503,7 @@ Public Class clStampa_Generazione_sf
 
                 If bin IsNot Nothing Then
 
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_H)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.H)
 
                     ' Outside Lombardia mode, each file covers one service. Its columns are: 0
                     ' tbin, 1 θc, 2 θh, 3 η, 4 COP, 6 FC, 7 Qout, 8 Qin, 9 Qaux, 10 Qint.
@@ -572,7 +572,7 @@ Public Class clStampa_Generazione_sf
 
 
                 If bin IsNot Nothing Then
-                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.Globale_W)
+                    Tabella_Intestazione(clDati.E_SINGOLO_SERVIZIO.W)
 
                     For Each key As Integer In bin.Keys
                         qualeTabella = E_TABELLA.Pdc_BIN_w_t
@@ -798,11 +798,11 @@ Public Class clStampa_Generazione_sf
 
         Dim OUT As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_H
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 OUT = gen_CALCOLO.outH
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_W
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 OUT = gen_CALCOLO.outW
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_C
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 OUT = gen_CALCOLO.outC
         End Select
 
@@ -816,11 +816,11 @@ Public Class clStampa_Generazione_sf
         Dim stampaQl As Boolean = True
 
         Select Case gen_XML.categoria
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratori
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 stampaQl = False
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore
                 stampaQl = False
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 stampaQl = False
         End Select
 
@@ -855,9 +855,9 @@ Public Class clStampa_Generazione_sf
                 Testo_Riga = "Qv,el,mandata"
                 For i = 0 To 11
                     Select Case singoloServizio
-                        Case clDati.E_SINGOLO_SERVIZIO.Globale_H
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             Valore(i) = UTA.OUT_H.Qve_el_Mandata(i) * coeff_Um
-                        Case clDati.E_SINGOLO_SERVIZIO.Globale_C
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             Valore(i) = UTA.OUT_C.Qve_el_Mandata(i) * coeff_Um
                     End Select
                 Next
@@ -866,9 +866,9 @@ Public Class clStampa_Generazione_sf
                 Testo_Riga = "Qv,el,ripresa"
                 For i = 0 To 11
                     Select Case singoloServizio
-                        Case clDati.E_SINGOLO_SERVIZIO.Globale_H
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             Valore(i) = UTA.OUT_H.Qve_el_Ripresa(i) * coeff_Um
-                        Case clDati.E_SINGOLO_SERVIZIO.Globale_C
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             Valore(i) = UTA.OUT_C.Qve_el_Ripresa(i) * coeff_Um
                     End Select
                 Next
@@ -991,12 +991,12 @@ Public Class clStampa_Generazione_sf
 
                 ' Electric pumps and electric generators report their input through the electric
                 ' quantity, so the Qgn,in row matches the SPF input used in CreazioneTabelle.
-                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico Then
+                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                     Dim pdc As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore, gen_XML.Servizio)
                     pdc.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                     elettrica = pdc.PompaElettrica
                     pdc = Nothing
-                ElseIf gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+                ElseIf gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                     elettrica = True
                 End If
 
@@ -1021,12 +1021,12 @@ Public Class clStampa_Generazione_sf
                 Dim elettrica As Boolean = False
 
 
-                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico Then
+                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                     Dim pdc As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore, gen_XML.Servizio)
                     pdc.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                     elettrica = pdc.PompaElettrica
                     pdc = Nothing
-                ElseIf gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+                ElseIf gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                     elettrica = True
                 End If
 
@@ -1070,13 +1070,13 @@ Public Class clStampa_Generazione_sf
         Tabella1Colonna_Intestazione(singoloServizio)
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_H
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 If Mandata Then
                     Tabella1Colonna_Riga(My.Resources.Portata_effettiva, "-", UTA.OUT_H.VentilatoreMandata_PercPortataEffettiva)
                 Else
                     Tabella1Colonna_Riga(My.Resources.Portata_effettiva, "-", UTA.OUT_H.VentilatoreRipresa_PercPortataEffettiva)
                 End If
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_C
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If Mandata Then
                     Tabella1Colonna_Riga(My.Resources.Portata_effettiva, "-", UTA.OUT_C.VentilatoreMandata_PercPortataEffettiva)
                 Else
@@ -1112,11 +1112,11 @@ Public Class clStampa_Generazione_sf
         row.Height = dimensioneFont * 1.6
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_H
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 GestoreSyncfusion.scriviCella(row, My.Resources.Riscaldamento, dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_W
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 GestoreSyncfusion.scriviCella(row, My.Resources.ACS, dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_C
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 GestoreSyncfusion.scriviCella(row, My.Resources.Raffrescamento, dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
             Case Else
                 GestoreSyncfusion.scriviCella(row, "", dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
@@ -1272,11 +1272,11 @@ Public Class clStampa_Generazione_sf
 
         ' Prima riga di intestazione
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_H
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 GestoreSyncfusion.scriviCella(row, My.Resources.Riscaldamento, dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_W
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 GestoreSyncfusion.scriviCella(row, My.Resources.ACS, dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
-            Case clDati.E_SINGOLO_SERVIZIO.Globale_C
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 GestoreSyncfusion.scriviCella(row, My.Resources.Raffrescamento, dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)
             Case Else
                 GestoreSyncfusion.scriviCella(row, "", dimensioneFont, dimensioneFont * 9, Color.FromArgb(213, 213, 213), HorizontalAlignment.Center)

@@ -873,10 +873,10 @@ Public Class clStampa_Illuminazione_sf
         Dim CodificaDestinazioneUso = String.Format("{0}.{1}", (elemento.DestinazioneUso + 1).ToString, (elemento.N_stop + 1).ToString)
         Dim FrazioneCorsa = Archivi.Ascensore.GetFrazioneCorsa(CodificaDestinazioneUso)
 
-        Dim PercMassaBilanciamento = IIf(elemento.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.Idraulico, 0, elemento.P)
+        Dim PercMassaBilanciamento = IIf(elemento.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.IMPIANTI_IDRAULICI, 0, elemento.P)
         ' The value is 1 for hydraulic units, 0 without a counterweight and 0.3 otherwise. It
         ' enters WCSC as (1 - value) and is printed on the Frazione_bilanciata row.
-        Dim PerTempoBilanciamento = IIf(elemento.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.Idraulico, 1, IIf(elemento.PresenzaMassaBilanciamento = Archivi.Ascensore.E_MASSA_BILANCIAMENTO.No, 0, 0.3))
+        Dim PerTempoBilanciamento = IIf(elemento.Tipologia = Archivi.Ascensore.E_TIPOLOGIA.IMPIANTI_IDRAULICI, 1, IIf(elemento.PresenzaMassaBilanciamento = Archivi.Ascensore.E_MASSA_BILANCIAMENTO.SENZA_MASSA, 0, 0.3))
         Dim ClasPortata = Archivi.Ascensore.GetClassificazionePerPortata(elemento.P)
         Dim CM As Single = Archivi.Ascensore.GetCaricoMedioSupporto(ClasPortata)
         Dim CB As Single = Archivi.Ascensore.GetCoeffBilanciamento(elemento.Tipologia)
@@ -953,8 +953,8 @@ Public Class clStampa_Illuminazione_sf
         Dim CodificaDestinazioneUso = String.Format("{0}.{1}", (elemento.DestinazioneUso + 1).ToString, (elemento.N_stop + 1).ToString)
         Dim FrazioneCorsa = Archivi.MontaCarico.GetFrazioneCorsa(CodificaDestinazioneUso)
 
-        Dim PercMassaBilanciamento = IIf(elemento.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.Idraulico, 0, elemento.P)
-        Dim PerTempoBilanciamento = IIf(elemento.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.Idraulico, 1, IIf(elemento.PresenzaMassaBilanciamento = Archivi.MontaCarico.E_MASSA_BILANCIAMENTO_MONTACARICO.No, 0, 0.3))
+        Dim PercMassaBilanciamento = IIf(elemento.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.IMPIANTI_IDRAULICI, 0, elemento.P)
+        Dim PerTempoBilanciamento = IIf(elemento.Tipologia = Archivi.MontaCarico.E_TIPOLOGIA_MONTACARICO.IMPIANTI_IDRAULICI, 1, IIf(elemento.PresenzaMassaBilanciamento = Archivi.MontaCarico.E_MASSA_BILANCIAMENTO_MONTACARICO.SENZA_MASSA, 0, 0.3))
         Dim ClasPortata = Archivi.MontaCarico.GetClassificazionePerPortata(elemento.P)
         ' Average load is fixed at 0.25 for goods lifts rather than looked up by capacity class.
         Dim CM = 0.25
@@ -1049,7 +1049,7 @@ Public Class clStampa_Illuminazione_sf
         ' divides by 0.75. Other operation multiplies by 0.75 * FabbAvv * (hadj / tan alfa - 1).
         ' All other types use the length l times hadj. 3,600,000 is the number of joules in a kWh.
         ' Example: 3,678,750 * 5 m * (1 + 0.05 / tan 30°) / 0.75 / 3600000 ≈ 7.40.
-        Dim PmAFGCC_Giornaliero As Object = IIf(elemento.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.ADV Or elemento.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.APV, IIf(elemento.TipoFunzionamento = Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.steposteponi, ((PnAPS_semplificato * elemento.h) * (1 + (hadj / Math.Tan(elemento.alfa * Math.PI / 180)))) / CfF_7 / 3600000, ((PnAPS_semplificato * elemento.h * CfF_7 * FabbAvv) * ((-1) + (hadj / Math.Tan(elemento.alfa * Math.PI / 180)))) / 3600000), (PnAPS_semplificato * elemento.l * hadj) / CfF_7 / 3600000)
+        Dim PmAFGCC_Giornaliero As Object = IIf(elemento.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE Or elemento.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO, IIf(elemento.TipoFunzionamento = Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_SALITA, ((PnAPS_semplificato * elemento.h) * (1 + (hadj / Math.Tan(elemento.alfa * Math.PI / 180)))) / CfF_7 / 3600000, ((PnAPS_semplificato * elemento.h * CfF_7 * FabbAvv) * ((-1) + (hadj / Math.Tan(elemento.alfa * Math.PI / 180)))) / 3600000), (PnAPS_semplificato * elemento.l * hadj) / CfF_7 / 3600000)
 
         ' Daily need is the operating, standby, start, low-speed and movement terms plus
         ' E_altri_d. It is printed at key 11.

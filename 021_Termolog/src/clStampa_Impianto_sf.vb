@@ -100,7 +100,7 @@ Public Class clStampa_Impianto_sf
 
             Select Case SingoloServizio
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.clima
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
 
                     For Each Ram_H In ZR.Ramificazioni_H
@@ -162,7 +162,7 @@ Public Class clStampa_Impianto_sf
                         rigaVuota()
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.DHW
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     For Each Ram_W As cl_Ramificazione_W In ZR.Ramificazioni_W
 
                         TitoloTabella(ZR.Descrizione & " - " & Ram_W.Nome & " - " & Edificio.SistemiImpiantistici_W.Find(Ram_W.GUID_SI).Nome)
@@ -183,7 +183,7 @@ Public Class clStampa_Impianto_sf
                         rigaVuota()
                     Next
 
-                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Raf
+                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C
 
                     For Each Ram_C In ZR.Ramificazioni_C
 
@@ -245,7 +245,7 @@ Public Class clStampa_Impianto_sf
         ' Tertiary distribution exists only for heating and cooling. The legend is reset even
         ' when the heading below is skipped, so the stampaLegenda call at the end prints
         ' nothing in that case.
-        If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.clima Or SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Raf Then
+        If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Or SingoloServizio = clDati.E_SINGOLO_SERVIZIO.C Then
 
             dictLegenda = New Dictionary(Of String, String)
 
@@ -256,7 +256,7 @@ Public Class clStampa_Impianto_sf
 
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.clima
+                    Case clDati.E_SINGOLO_SERVIZIO.H
 
                         For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
 
@@ -308,7 +308,7 @@ Public Class clStampa_Impianto_sf
 
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.Raf
+                    Case clDati.E_SINGOLO_SERVIZIO.C
 
                         For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
                             If SI_C.IsIdronico Then
@@ -377,15 +377,15 @@ Public Class clStampa_Impianto_sf
 
             rigaVuota()
             Select Case SingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.clima, clDati.E_SINGOLO_SERVIZIO.Raf
+                Case clDati.E_SINGOLO_SERVIZIO.H, clDati.E_SINGOLO_SERVIZIO.C
                     aggiungiTitoloCommento(My.Resources.DISTRIBUZIONE_SECONDARIA)
-                Case clDati.E_SINGOLO_SERVIZIO.DHW
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     aggiungiTitoloCommento(My.Resources.DISTRIBUZIONE_DETTAGLIATA_rici)
 
             End Select
 
             Select Case SingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.clima
+                Case clDati.E_SINGOLO_SERVIZIO.H
 
                     For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
 
@@ -450,7 +450,7 @@ Public Class clStampa_Impianto_sf
 
                 ' Hot water is tabulated per system, not per branch. The recirculation loss
                 ' and auxiliary rows sit in the same table as the utility rows.
-                Case clDati.E_SINGOLO_SERVIZIO.DHW
+                Case clDati.E_SINGOLO_SERVIZIO.W
 
                     For Each SI_W As cl_SistemaImpiantistico_W In Me.DettagliImpianto.SistemiImpiantistici_W
 
@@ -486,7 +486,7 @@ Public Class clStampa_Impianto_sf
                         End If
                     Next
 
-                Case clDati.E_SINGOLO_SERVIZIO.Raf
+                Case clDati.E_SINGOLO_SERVIZIO.C
 
                     For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
 
@@ -554,7 +554,7 @@ durNonInserisceTesIntem:
             rigaVuota()
 
             Select Case SingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.clima
+                Case clDati.E_SINGOLO_SERVIZIO.H
 
                     For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
 
@@ -597,7 +597,7 @@ durNonInserisceTesIntem:
 
                     Next
 
-                Case clDati.E_SINGOLO_SERVIZIO.DHW
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     For Each SI_W In Me.DettagliImpianto.SistemiImpiantistici_W
 
                         ' No IsIdronico test here: every non-analytic hot-water system is
@@ -622,7 +622,7 @@ durNonInserisceTesIntem:
 
                     Next
 
-                Case clDati.E_SINGOLO_SERVIZIO.Raf
+                Case clDati.E_SINGOLO_SERVIZIO.C
 
                     For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
 
@@ -654,7 +654,7 @@ durNonInserisceTesIntem:
         End If
 
 
-        If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.clima Or SingoloServizio = clDati.E_SINGOLO_SERVIZIO.Raf Then
+        If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Or SingoloServizio = clDati.E_SINGOLO_SERVIZIO.C Then
 
             dictLegenda = New Dictionary(Of String, String)
             If Dettagli.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, SingoloServizio) OrElse Dettagli.PresentiSI_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, SingoloServizio) Then
@@ -669,16 +669,16 @@ durNonInserisceTesIntem:
 
                 rigaVuota()
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.clima
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         aggiungiTitoloCommento(My.Resources.DISTRIBUZIONE_PRIMARIA)
-                    Case clDati.E_SINGOLO_SERVIZIO.Raf
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         aggiungiTitoloCommento(My.Resources.DISTRIBUZIONE_PRIMARIA)
 
                 End Select
 
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.clima
+                    Case clDati.E_SINGOLO_SERVIZIO.H
 
                         For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
 
@@ -713,7 +713,7 @@ durNonInserisceTesIntem:
                             End If
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.Raf
+                    Case clDati.E_SINGOLO_SERVIZIO.C
 
                         For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
 
@@ -761,12 +761,12 @@ durNonInserisceTesPrimario:
 
             ' The condition reduces to "legge90_lombardia off, or service is DHW": under
             ' legge90_lombardia only hot-water pipes are tabulated.
-            If Not legge90_lombardia OrElse (legge90_lombardia AndAlso SingoloServizio = clDati.E_SINGOLO_SERVIZIO.DHW) Then
+            If Not legge90_lombardia OrElse (legge90_lombardia AndAlso SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W) Then
 
                 aggiungiTitoloVerde(My.Resources.TUBI_ACQUA_PERDITE_E_RECUPERI)
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.clima
+                    Case clDati.E_SINGOLO_SERVIZIO.H
 
                         For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
 
@@ -793,7 +793,7 @@ durNonInserisceTesPrimario:
                                                 ' The pipe list comes from the building for this
                                                 ' zone and branch; the service passed must match the
                                                 ' branch type.
-                                                Dim ColTubazioneZR = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.clima, ZR.Id, Ram_H.GUID)
+                                                Dim ColTubazioneZR = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.H, ZR.Id, Ram_H.GUID)
 
                                                 If ColTubazioneZR.Count > 0 Then
                                                     For Each Tubo In ColTubazioneZR
@@ -811,7 +811,7 @@ durNonInserisceTesPrimario:
                                                 End If
 
 
-                                                Dim ColTubazioneZRTerziario = Me.Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.clima, ZR.Id, Ram_H.GUID)
+                                                Dim ColTubazioneZRTerziario = Me.Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.H, ZR.Id, Ram_H.GUID)
 
                                                 If ColTubazioneZRTerziario.Count > 0 Then
                                                     For Each Tubo In ColTubazioneZRTerziario
@@ -834,7 +834,7 @@ durNonInserisceTesPrimario:
                                 End If
                             End If
                         Next
-                    Case clDati.E_SINGOLO_SERVIZIO.DHW
+                    Case clDati.E_SINGOLO_SERVIZIO.W
 
                         For Each SI_W As cl_SistemaImpiantistico_W In Me.DettagliImpianto.SistemiImpiantistici_W
 
@@ -856,7 +856,7 @@ durNonInserisceTesPrimario:
 
                                         If Ram_W.GUID_SI = SI_W.GUID Then
 
-                                            Dim ColTubazioneZR = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.DHW, ZR.Id, Ram_W.GUID)
+                                            Dim ColTubazioneZR = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.W, ZR.Id, Ram_W.GUID)
 
 
                                             If ColTubazioneZR.Count > 0 Then
@@ -880,7 +880,7 @@ durNonInserisceTesPrimario:
                             End If
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.Raf
+                    Case clDati.E_SINGOLO_SERVIZIO.C
 
                         For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
 
@@ -901,7 +901,7 @@ durNonInserisceTesPrimario:
 
                                             If Ram_C.GUID_SI = SI_C.GUID Then
 
-                                                Dim ColTubazioneZR_C = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.Raf, ZR.Id, Ram_C.GUID)
+                                                Dim ColTubazioneZR_C = Me.Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.C, ZR.Id, Ram_C.GUID)
 
                                                 If ColTubazioneZR_C.Count > 0 Then
                                                     For Each Tubo As clTubazione In ColTubazioneZR_C
@@ -915,7 +915,7 @@ durNonInserisceTesPrimario:
                                                 End If
 
 
-                                                Dim ColTubazioneZRTerz = Me.Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.Raf, ZR.Id, Ram_C.GUID)
+                                                Dim ColTubazioneZRTerz = Me.Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(E_SERVIZIO.C, ZR.Id, Ram_C.GUID)
 
                                                 If ColTubazioneZRTerz.Count > 0 Then
                                                     For Each Tubo As clTubazione In ColTubazioneZRTerz
@@ -950,14 +950,14 @@ durNonInserisceTesPrimario:
             dictLegenda = New Dictionary(Of String, String)
 
 
-            If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.DHW Then
+            If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.W Then
 
                 If Dettagli.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, SingoloServizio) Then
 
                     aggiungiTitoloVerde(My.Resources.CANALI_D_ARIA_PERDITE_E_TEMPER)
 
                     Select Case SingoloServizio
-                        Case clDati.E_SINGOLO_SERVIZIO.clima
+                        Case clDati.E_SINGOLO_SERVIZIO.H
 
                             For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
 
@@ -981,7 +981,7 @@ durNonInserisceTesPrimario:
 
                                                 If Ram_H.GUID_SI = SI_H.GUID Then
 
-                                                    Dim ColTubazioneZR_Aria = Me.Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.clima, ZR.Id, Ram_H.GUID, False)
+                                                    Dim ColTubazioneZR_Aria = Me.Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.H, ZR.Id, Ram_H.GUID, False)
 
                                                     If ColTubazioneZR_Aria.Count > 0 Then
                                                         For Each clTubo As clTubazione_Aria In ColTubazioneZR_Aria
@@ -1008,7 +1008,7 @@ durNonInserisceTesPrimario:
 
                             Next
 
-                        Case clDati.E_SINGOLO_SERVIZIO.Raf
+                        Case clDati.E_SINGOLO_SERVIZIO.C
 
                             For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
 
@@ -1029,7 +1029,7 @@ durNonInserisceTesPrimario:
 
                                                 If Ram_C.GUID_SI = SI_C.GUID Then
 
-                                                    Dim ColTubazioneZR_Aria = Me.Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.Raf, ZR.Id, Ram_C.GUID, False)
+                                                    Dim ColTubazioneZR_Aria = Me.Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(E_SERVIZIO.C, ZR.Id, Ram_C.GUID, False)
 
                                                     If ColTubazioneZR_Aria.Count > 0 Then
                                                         For Each clTubo As clTubazione_Aria In ColTubazioneZR_Aria
@@ -1071,7 +1071,7 @@ durNonInserisceTesPrimario:
                 aggiungiTitoloVerde(My.Resources.ACCUMULO0)
 
                 Select Case SingoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.clima
+                    Case clDati.E_SINGOLO_SERVIZIO.H
 
                         For Each SI_H In Me.DettagliImpianto.SistemiImpiantistici_H
                             For Each Acc As cl_Accumulo In Me.DettagliImpianto.Accumuli
@@ -1100,7 +1100,7 @@ durNonInserisceTesPrimario:
                             Next
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.DHW
+                    Case clDati.E_SINGOLO_SERVIZIO.W
 
                         For Each SI_W As cl_SistemaImpiantistico_W In Me.DettagliImpianto.SistemiImpiantistici_W
                             For Each Acc As cl_Accumulo In Me.DettagliImpianto.Accumuli
@@ -1123,7 +1123,7 @@ durNonInserisceTesPrimario:
                             Next
                         Next
 
-                    Case clDati.E_SINGOLO_SERVIZIO.Raf
+                    Case clDati.E_SINGOLO_SERVIZIO.C
 
                         For Each SI_C In Me.DettagliImpianto.SistemiImpiantistici_C
                             For Each Acc As cl_Accumulo In Me.DettagliImpianto.Accumuli
@@ -1163,11 +1163,11 @@ durNonInserisceTesPrimario:
                     Dim Serve_ = False
 
                     Select Case SingoloServizio
-                        Case clDati.E_SINGOLO_SERVIZIO.clima
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             Serve_ = Acc.Serve_H
-                        Case clDati.E_SINGOLO_SERVIZIO.DHW
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             Serve_ = Acc.Serve_W
-                        Case clDati.E_SINGOLO_SERVIZIO.Raf
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             Serve_ = Acc.Serve_C
                     End Select
 
@@ -1183,7 +1183,7 @@ durNonInserisceTesPrimario:
                         Riga_Accumulo(Acc)
 
                         'Inserimento righe locali in base a LOOP
-                        If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.DHW Then
+                        If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.W Then
                             ' Riga_Accumulo has no DHW Case for Qlrh,s. Calling it for DHW
                             ' would write a zero row with the previous row's label. That is
                             ' why the recovery row is skipped for hot water.
@@ -1216,7 +1216,7 @@ durNonInserisceTesPrimario:
             ' Solar thermal is tabulated only for heating and DHW and only outside
             ' legge90_lombardia. Cooling never gets solar tables, which is what keeps
             ' Riga_SolareTermico from running without an output set.
-            If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.clima Or SingoloServizio = clDati.E_SINGOLO_SERVIZIO.DHW Then
+            If SingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Or SingoloServizio = clDati.E_SINGOLO_SERVIZIO.W Then
 
                 If DettagliImpianto.PresentiSolariTermici_perServizio(SingoloServizio) Then
 
@@ -1229,9 +1229,9 @@ durNonInserisceTesPrimario:
                         Dim Consideralo = False
 
                         Select Case SingoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.clima
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 If SolTerm.boolServoH Then Consideralo = True
-                            Case clDati.E_SINGOLO_SERVIZIO.DHW
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 If SolTerm.boolServoW Then Consideralo = True
                         End Select
 
@@ -1415,9 +1415,9 @@ durNonInserisceTesPrimario:
         Dim SolTermOUTPUT As cl_SolareTermico_OUTPUT_PerServizio = Nothing
 
         Select Case SingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.clima
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 SolTermOUTPUT = SOL.outH
-            Case clDati.E_SINGOLO_SERVIZIO.DHW
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 SolTermOUTPUT = SOL.outW
         End Select
 
@@ -1468,7 +1468,7 @@ durNonInserisceTesPrimario:
         Array.Clear(Me.Valore, 0, 12)
 
         Select Case SingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.clima
+            Case clDati.E_SINGOLO_SERVIZIO.H
 
                 Select Case Me.qualeRigaTabella
                     Case E_RIGA_TABELLA.Accumulo_Qd_in
@@ -1508,7 +1508,7 @@ durNonInserisceTesPrimario:
                         SI_H = Nothing
                 End Select
 
-            Case clDati.E_SINGOLO_SERVIZIO.DHW
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
                 Select Case Me.qualeRigaTabella
                     Case E_RIGA_TABELLA.Accumulo_Qd_in
@@ -1538,7 +1538,7 @@ durNonInserisceTesPrimario:
                         SI_W = Nothing
                 End Select
 
-            Case clDati.E_SINGOLO_SERVIZIO.Raf
+            Case clDati.E_SINGOLO_SERVIZIO.C
 
                 Select Case Me.qualeRigaTabella
                     Case E_RIGA_TABELLA.Accumulo_Qd_in
@@ -1760,7 +1760,7 @@ durNonInserisceTesPrimario:
         'riga U: trasmittanza
         'LIGURIA: cambiato Psi per primario e acqua
 
-        If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.DHW OrElse primario Then
+        If SingoloServizio <> clDati.E_SINGOLO_SERVIZIO.W OrElse primario Then
             ' The U row is left out only for non-primary DHW pipes. Every pipe of other
             ' services, and every primary pipe, shows it.
             qualeRigaTabella = E_RIGA_TABELLA.Distribuzione_Tubo_ACQUA_U

@@ -144,13 +144,13 @@ Public Class clStampa_Involucro_sf
 
         Select Case SingoloServizio
 
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 aggiungiTitoloVerde(My.Resources.RISCALDAMENTO_Fabbisogni_di_in)
 
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 aggiungiTitoloVerde(My.Resources.RAFFRESCAMENTO_Fabbisogni_di_i)
 
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 aggiungiTitoloVerde(My.Resources.ACQUA_CALDA_SANITARIA_Risultat)
         End Select
 
@@ -162,14 +162,14 @@ Public Class clStampa_Involucro_sf
 
             Select Case SingoloServizio
 
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.H, E_SINGOLO_SERVIZIO.C
                     TitoloTabella(ZR.Descrizione)
                     rigaVuotaPiccola()
                     Tabella_Intestazione()
                     TabellaHC(ZR)
                     rigaVuota()
 
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
 
                     ' Zones without hot water get no table. If every zone lacks it, the legend
                     ' stays empty and stampaLegenda prints nothing.
@@ -195,7 +195,7 @@ Public Class clStampa_Involucro_sf
 
         ' Skipped for legge90_lombardia and for ACS. In that case the dictionary stays empty and
         ' the second stampaLegenda writes nothing.
-        If Not legge90_lombardia AndAlso SingoloServizio <> E_SINGOLO_SERVIZIO.ACS Then
+        If Not legge90_lombardia AndAlso SingoloServizio <> E_SINGOLO_SERVIZIO.W Then
             aggiungiTitoloVerde(My.Resources.Ambienti_confinanti)
             rigaVuota()
 
@@ -272,14 +272,14 @@ Public Class clStampa_Involucro_sf
 
                 Select Case SingoloServizio
 
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.ggMeseRiscaldamento(i)
                         Next
                         Testo_legenda = My.Resources.numero_giorni_di_riscaldamento
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.ggMeseRaffrescamento(i)
                         Next
@@ -293,12 +293,12 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.apporti_di_energia_termica_dov
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.Qi(i) * coeff_Um
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.Qi(i) * coeff_Um
                         Next
@@ -310,12 +310,12 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.apporti_di_energia_termica_dov0
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.Qsol_i(i) * coeff_Um
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.Qsol_i(i) * coeff_Um
                         Next
@@ -327,12 +327,12 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.apporti_di_energia_termica_dov1
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.Qsol_e(i) * coeff_Um
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.Qsol_e(i) * coeff_Um
                         Next
@@ -344,12 +344,12 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.apporti_totali_di_energia_term
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.Qgn(i) * coeff_Um
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.Qgn(i) * coeff_Um
                         Next
@@ -362,7 +362,7 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.scambi_di_energia_termica_tota
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             ' In Lombardia mode the value is derived rather than summed from Qd,
                             ' Qg, Qu and Qa. Example: QH_ht_EFF 100 − QHv_EFF 30 − Qr 5 + Qsol_e 2
@@ -375,7 +375,7 @@ Public Class clStampa_Involucro_sf
 
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             If legge90_lombardia Then
                                 Valore(i) = (ZR.outINV.risultatiC.QC_ht_EFF(i) - ZR.outINV.risultatiC.QCv_EFF(i) - ZR.outINV.risultatiC.Qr(i) + ZR.outINV.risultatiC.Qsol_e(i)) * coeff_Um
@@ -391,12 +391,12 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.extraflusso_termico_dovuto_all
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.Qr(i) * coeff_Um
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.Qr(i) * coeff_Um
                         Next
@@ -407,7 +407,7 @@ Public Class clStampa_Involucro_sf
 
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Testo_Riga = IIf(legge90_lombardia, "QV,adj,H", "QH,ve")
 
                         For i As Integer = 0 To 11
@@ -416,7 +416,7 @@ Public Class clStampa_Involucro_sf
 
                         Testo_legenda = My.Resources.scambio_di_energia_termica_per
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Testo_Riga = IIf(legge90_lombardia, "QV,adj,C", "QC,ve")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.QCv_EFF(i) * coeff_Um
@@ -428,14 +428,14 @@ Public Class clStampa_Involucro_sf
             Case E_RIGA_TABELLA.QHht_QCht_EFF
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Testo_Riga = IIf(legge90_lombardia, "QL,adj,net,H", "QH,ht")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.QH_ht_EFF(i) * coeff_Um
                         Next
                         Testo_legenda = My.Resources.scambio_di_energia_termica_tot
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Testo_Riga = IIf(legge90_lombardia, "QL,adj,net,C", "QC,ht")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.QC_ht_EFF(i) * coeff_Um
@@ -449,13 +449,13 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.rapporto_apporti_dispersioni
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Testo_Riga = IIf(legge90_lombardia, "γH,adj", "gamma H")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.gammaH_EFF(i)
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Testo_Riga = IIf(legge90_lombardia, "γC,adj", "gamma C")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.gammaC_EFF(i)
@@ -467,13 +467,13 @@ Public Class clStampa_Involucro_sf
 
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Testo_Riga = IIf(legge90_lombardia, "ηG,H,adj", "etaH,gn")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.etaH_gn_EFF(i)
                         Next
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Testo_Riga = IIf(legge90_lombardia, "ηL,H,adj", "etaC,gn")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.etaC_ls_EFF(i)
@@ -483,14 +483,14 @@ Public Class clStampa_Involucro_sf
 
             Case E_RIGA_TABELLA.QHnd_QCnd
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Testo_Riga = IIf(legge90_lombardia, "QNH,adj,fraz", "QH,nd")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiH.QH_nd(i) * coeff_Um
                         Next
                         Testo_legenda = My.Resources.fabbisogno_ideale_di_energia_t
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Testo_Riga = IIf(legge90_lombardia, "QNC,adj,fraz", "QC,nd")
                         For i As Integer = 0 To 11
                             Valore(i) = ZR.outINV.risultatiC.QC_nd(i) * coeff_Um
@@ -735,7 +735,7 @@ Public Class clStampa_Involucro_sf
                     Dim Nu As Double = Val(values(i))
 
                     ' For this activity type the count is replaced by the zone's useful area.
-                    If tipoattivita = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.LCD Then
+                    If tipoattivita = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Esercizio_commerciale_senza_obbligo_servizi_igienici Then
                         Nu = ZR.SupUtile
                     End If
 
@@ -828,7 +828,7 @@ Public Class clStampa_Involucro_sf
                 Testo_legenda = My.Resources.fattore_di_correzione_dello_sc
 
                 Select Case SingoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
 
                         For i As Integer = 0 To 11
                             ' btr,x is a single seasonal value, repeated in every month.
@@ -836,7 +836,7 @@ Public Class clStampa_Involucro_sf
                         Next
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Btr_x_Raff_2013
@@ -851,7 +851,7 @@ Public Class clStampa_Involucro_sf
 
                 Select Case SingoloServizio
 
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
 
                         ' Temperatures are not scaled by coeff_Um.
                         For i As Integer = 0 To 11
@@ -859,7 +859,7 @@ Public Class clStampa_Involucro_sf
                         Next
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.TetaU_Raff(i)
@@ -873,14 +873,14 @@ Public Class clStampa_Involucro_sf
 
                 Select Case SingoloServizio
 
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qr_Risc_2013(i) * coeff_Um
                         Next
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qr_Raff_2013(i) * coeff_Um
@@ -895,14 +895,14 @@ Public Class clStampa_Involucro_sf
 
                 Select Case SingoloServizio
 
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_i_risc(i) * coeff_Um
                         Next
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_i_raff(i) * coeff_Um
@@ -916,14 +916,14 @@ Public Class clStampa_Involucro_sf
 
                 Select Case SingoloServizio
 
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_e_risc(i) * coeff_Um
                         Next
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.Qsol_e_raff(i) * coeff_Um
@@ -938,14 +938,14 @@ Public Class clStampa_Involucro_sf
 
                 Select Case SingoloServizio
 
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.coeff_Sse_i_Risc(i)
                         Next
 
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
 
                         For i As Integer = 0 To 11
                             Valore(i) = ZNR_Serra.outINV_ZNR_Serra.coeff_Sse_i_Raff(i)

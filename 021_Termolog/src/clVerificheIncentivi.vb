@@ -59,7 +59,7 @@ Public Class clVerificheIncentivi
 
         Dim ULimite As Double = 0
         Select Case TipoStruttura
-            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioOrizzOpaca
+            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                 ' ToUpper makes the letter case-insensitive. A letter with spaces around it does
                 ' not match and falls to Case Else.
                 Select Case ZonaClimatica_LETTERA.ToUpper
@@ -72,7 +72,7 @@ Public Class clVerificheIncentivi
                 End Select
             ' Single glazing and thick double glazing take the window limits here, even though
             ' Sostituzioni_Strutture handles them in the wall branch.
-            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroCamera, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroSingolo, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.DoppioVetroMag7mm
+            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                 Select Case ZonaClimatica_LETTERA.ToUpper
                     Case "A" : ULimite = 2.6
                     Case "B" : ULimite = 2.6
@@ -81,7 +81,7 @@ Public Class clVerificheIncentivi
                     Case "E" : ULimite = 1.3
                     Case Else : ULimite = 1
                 End Select
-            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroVert
+            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                 Select Case ZonaClimatica_LETTERA.ToUpper
                     Case "A" : ULimite = 0.38
                     Case "B" : ULimite = 0.38
@@ -92,7 +92,7 @@ Public Class clVerificheIncentivi
                 End Select
             ' In this table zone A (0.43) differs from B (0.40); in the tables above A and B share
             ' a value.
-            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PareteContrOpaca
+            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
 
                 Select Case ZonaClimatica_LETTERA.ToUpper
                     Case "A" : ULimite = 0.43
@@ -102,7 +102,7 @@ Public Class clVerificheIncentivi
                     Case "E" : ULimite = 0.25
                     Case Else : ULimite = 0.23
                 End Select
-            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.UnknownTAO
+            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                 'vuoto
         End Select
 
@@ -147,7 +147,7 @@ Public Class clVerificheIncentivi
             ' its state list from every substitution, so a single call covers them all and the
             ' generator tables are written once.
             For Each SostituzioneGenerico As Archivi.Certificazione.Sostituzione In Me.Scenario.Sostituzioni
-                If SostituzioneGenerico.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
+                If SostituzioneGenerico.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     SostituzioneGeneratori = Sostituzioni_Generatori(SostituzioneGenerico, Scenario)
                     Exit For
                 End If
@@ -162,7 +162,7 @@ Public Class clVerificheIncentivi
             ' thermal system in edificio whose Stato equals that substitution's StatoImpianto. The
             ' two Exit For statements keep it to one section, however many match.
             For i = 0 To Me.Scenario.Sostituzioni.Count - 1
-                If Me.Scenario.Sostituzioni(i).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare Then
+                If Me.Scenario.Sostituzioni(i).Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                     For k = 0 To edificio.SolariTermici.Count - 1
                         If edificio.SolariTermici(k).Stato = Me.Scenario.Sostituzioni(i).StatoImpianto Then
                             Call Installazione_SolareTermico(Scenario)
@@ -250,16 +250,16 @@ Public Class clVerificheIncentivi
             End If
 
             Select Case genPOMPA.FonteEnergia
-                Case Archivi.clPompaDiCalore.E_FonteEnergia.Aria, Archivi.clPompaDiCalore.E_FonteEnergia.AriaLatente, Archivi.clPompaDiCalore.E_FonteEnergia.AriaSensibile
+                Case Archivi.clPompaDiCalore.E_FonteEnergia.Aria, Archivi.clPompaDiCalore.E_FonteEnergia.AriaEsterna, Archivi.clPompaDiCalore.E_FonteEnergia.AriaEsterna
                     Select Case genPOMPA.FluidoPompa
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
                             TFredda = 7
                             TCalda = 20
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 3.9
                             End If
 
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Aria
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                             TFredda = 7
                             TCalda = 35
                             ' For air-to-air electric pumps, the heating limit depends on the
@@ -282,12 +282,12 @@ Public Class clVerificheIncentivi
                     End Select
 
 
-                Case Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFiume, Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFalda
+                Case Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago, Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                     Select Case genPOMPA.FluidoPompa
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
                             TFredda = 0
                             TCalda = 20
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Aria
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                             TFredda = 0
                             TCalda = 35
                     End Select
@@ -297,15 +297,15 @@ Public Class clVerificheIncentivi
                         COPGUE_LimiteMinimo = 4.3
                     End If
 
-                Case Archivi.clPompaDiCalore.E_FonteEnergia.Geoscambiato_Acqua_CircuitoAperto, Archivi.clPompaDiCalore.E_FonteEnergia.Geoscambiato_Acqua_CircuitoChiuso, Archivi.clPompaDiCalore.E_FonteEnergia.Germania_Suolo
+                Case Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago, Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato, Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato
                     Select Case genPOMPA.FluidoPompa
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
                             TFredda = 12
                             TCalda = 20
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 4.7
                             End If
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Aria
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                             TFredda = 10
                             TCalda = 35
                             If servizioRiscaldamento Then
@@ -323,45 +323,45 @@ Public Class clVerificheIncentivi
             End If
 
             Select Case genPOMPA.FonteEnergia
-                Case Archivi.clPompaDiCalore.E_FonteEnergia.Aria, Archivi.clPompaDiCalore.E_FonteEnergia.AriaLatente, Archivi.clPompaDiCalore.E_FonteEnergia.AriaSensibile
+                Case Archivi.clPompaDiCalore.E_FonteEnergia.Aria, Archivi.clPompaDiCalore.E_FonteEnergia.AriaEsterna, Archivi.clPompaDiCalore.E_FonteEnergia.AriaEsterna
                     Select Case genPOMPA.FluidoPompa
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
                             TFredda = 7
                             TCalda = 20
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 1.46
                             End If
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Aria
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                             TFredda = 7
                             TCalda = 30
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 1.38
                             End If
                     End Select
-                Case Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFiume, Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFalda
+                Case Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago, Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                     Select Case genPOMPA.FluidoPompa
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
                             TFredda = 0
                             TCalda = 20
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 1.59
                             End If
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Aria
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                             TFredda = 0
                             TCalda = 30
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 1.47
                             End If
                     End Select
-                Case Archivi.clPompaDiCalore.E_FonteEnergia.Geoscambiato_Acqua_CircuitoAperto, Archivi.clPompaDiCalore.E_FonteEnergia.Geoscambiato_Acqua_CircuitoChiuso, Archivi.clPompaDiCalore.E_FonteEnergia.Germania_Suolo
+                Case Archivi.clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago, Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato, Archivi.clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato
                     Select Case genPOMPA.FluidoPompa
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
                             TFredda = 10
                             TCalda = 20
                             If servizioRiscaldamento Then
                                 COPGUE_LimiteMinimo = 1.6
                             End If
-                        Case Archivi.clPompaDiCalore.E_FluidoPompa.Aria
+                        Case Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                             TFredda = 10
                             TCalda = 30
                             If servizioRiscaldamento Then
@@ -374,7 +374,7 @@ Public Class clVerificheIncentivi
         ' Heating pumps that are not ON_OFF get a 5% lower limit. Example: 3.9 × 95 / 100 = 3.705.
         ' This runs after the table, and the non-heating 2.6 is never reduced.
         If servizioRiscaldamento Then
-            If genPOMPA.TipoFunzionamento <> clPompaDiCalore.E_TipoFunzionamento.ON_OFF Then
+            If genPOMPA.TipoFunzionamento <> clPompaDiCalore.E_TipoFunzionamento.OnOff Then
                 COPGUE_LimiteMinimo = COPGUE_LimiteMinimo * 95 / 100
             End If
         End If
@@ -450,13 +450,13 @@ Public Class clVerificheIncentivi
         'verifico se esiste almeno un generatore della categoria richiesta prima di scrivere l'intestazione delle tabelle
         For Each generatoreRISC As Archivi.clGeneratoreBase_XML In generatori_XML
             Select Case generatoreRISC.categoria
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     If qualiGeneratori = e_QUALIGENERATORI.CaldaieCondensazione Then
                         If CType(generatoreRISC, Archivi.clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione Then
                             CaldaiaCondensazione_OK = True
                         End If
                     End If
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Aria, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Acqua
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     If qualiGeneratori = e_QUALIGENERATORI.Pompe Then
                         ' The list is created only when a heat pump is found. It is read only in
                         ' the Pompe pass, and only after the found-flag check, so the loop at the
@@ -464,7 +464,7 @@ Public Class clVerificheIncentivi
                         listaServizi_presenti = New List(Of String)
                         CaldaiaCondensazione_OK = True
                     End If
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomasse
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     If qualiGeneratori = e_QUALIGENERATORI.Biomasse Then
                         CaldaiaCondensazione_OK = True
                     End If
@@ -496,7 +496,7 @@ Public Class clVerificheIncentivi
         ' incentive row. The headers must already be written by the block above.
         For Each generatoreRISC As Archivi.clGeneratoreBase_XML In generatori_XML
             Select Case generatoreRISC.categoria
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas 'nella categoria gas rientrano anche le caldaie a condensazione
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE 'nella categoria gas rientrano anche le caldaie a condensazione
                     If qualiGeneratori = e_QUALIGENERATORI.CaldaieCondensazione Then
                         If CType(generatoreRISC, Archivi.clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione Then
                             'verifica caldaia a condensazione
@@ -566,7 +566,7 @@ Public Class clVerificheIncentivi
 
                         End If
                     End If
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Aria, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PdC_Acqua
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     If qualiGeneratori = e_QUALIGENERATORI.Pompe Then
                         Dim NomeGeneratore As String = generatoreRISC.NomeGeneratore
                         Dim Verifica As String = ""
@@ -637,7 +637,7 @@ Public Class clVerificheIncentivi
                             listaServizi_presenti.Add(testoAdeguato)
                         End If
                     End If
-                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomasse
+                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     If qualiGeneratori = e_QUALIGENERATORI.Biomasse Then
                         Dim GeneratoreCombustioneCondensazione As Boolean = False
                         Dim NomeGeneratore As String = generatoreRISC.NomeGeneratore
@@ -836,13 +836,13 @@ Public Class clVerificheIncentivi
     Private Function calcolaIncentivoCaldaia(ByVal Pn As Double) As Double
         'se qualche sostituzione di struttura è per isolamento a cappotto oin bolla il coefficiente passa a 0,55 di sconto
         For Each Sostituzione As Certificazione.Sostituzione In Me.Scenario.Sostituzioni
-            If Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroVert _
-                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura _
-                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PareteContrOpaca _
-                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioOrizzOpaca _
-                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroSingolo _
-                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.DoppioVetroMag7mm _
-                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano Then
+            If Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE _
+                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA _
+                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO _
+                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO _
+                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA _
+                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO _
+                Or Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO Then
                 Return 0.55
             End If
         Next
@@ -936,27 +936,27 @@ Public Class clVerificheIncentivi
 
         Select Case struttura.Tipo
             Case clProprietaProgetto.E_TIPO_STRUTTURA.vetro : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.d
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.ponte_ter
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 'vuoto
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.solaio : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.nonDefinito
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case struttura.TipoOpaca
-                    Case clProprietaProgetto.E_TIPO_OPACA.roof : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.a
-                    Case clProprietaProgetto.E_TIPO_OPACA.nessuna 'ERRORE
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.a
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE 'ERRORE
                         'vuoto
-                    Case clProprietaProgetto.E_TIPO_OPACA.parete_controterra : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
-                    Case clProprietaProgetto.E_TIPO_OPACA.floor : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
-                    Case clProprietaProgetto.E_TIPO_OPACA.solaio_controterra : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
-                    Case clProprietaProgetto.E_TIPO_OPACA.vuoto_zero, clProprietaProgetto.E_TIPO_OPACA.wall : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO, clProprietaProgetto.E_TIPO_OPACA.E_PARETE : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
                 End Select
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.inFinestra : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.opacoPrecalcolata
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case struttura.TipoPrecalcolata
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.wall : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.a
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.roof : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.floor : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.solaio_controterra : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.vuoto_zero, clProprietaProgetto.E_TIPO_PRECALCOLATA.parete_controterra : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.a
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.b
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE : TipoIntervento_Incentivo = e_TIPOLOGIAINTERVENTO_INCENTIVO.c
                 End Select
         End Select
 
@@ -965,12 +965,12 @@ Public Class clVerificheIncentivi
         ' is 1.
         Dim flagAbbattimento_20_percento As Boolean = True
         Select Case TERMOLOG.Archivi.ClGlobal.VERSO_DaStringaAEnum(struttura.verso)
-            Case ClGlobal.E_VERSO.ad_altra_strut_condizionata : flagAbbattimento_20_percento = True
-            Case ClGlobal.E_VERSO.ad_esterno : flagAbbattimento_20_percento = False
-            Case ClGlobal.E_VERSO.ad_interno : flagAbbattimento_20_percento = True
-            Case ClGlobal.E_VERSO.ad_ambiente_non_condizionato : flagAbbattimento_20_percento = False
-            Case ClGlobal.E_VERSO.ad_interno_a_contatto_terreno : flagAbbattimento_20_percento = True
-            Case ClGlobal.E_VERSO.serraSolare, ClGlobal.E_VERSO.ambiente : flagAbbattimento_20_percento = False
+            Case ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO : flagAbbattimento_20_percento = True
+            Case ClGlobal.E_VERSO.ESTERNO : flagAbbattimento_20_percento = False
+            Case ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA : flagAbbattimento_20_percento = True
+            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE : flagAbbattimento_20_percento = False
+            Case ClGlobal.E_VERSO.TERRENO : flagAbbattimento_20_percento = True
+            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA : flagAbbattimento_20_percento = False
         End Select
 
         ' With the flag and Insufflaggio = 1, the fixed caps 200, 120 and 100 are returned at
@@ -1049,7 +1049,7 @@ Public Class clVerificheIncentivi
         For i = 0 To Scenario.Sostituzioni.Count - 1
             Dim Sostituzione As Certificazione.Sostituzione = Scenario.Sostituzioni(i)
 
-            If Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.TAO Then
+            If Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                 ' IdDopo 0 means there is no new structure, so no row is written. A positive
                 ' IdDopo is looked up as nonDefinito; a negative one as opacoPrecalcolata with its
                 ' absolute value.
@@ -1070,14 +1070,14 @@ Public Class clVerificheIncentivi
 
 
                     Select Case Scenario.Sostituzioni(i).TipoStruttura
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                             SostituzioniTAO = True
                             Dim verso_STR As clProprietaProgetto.STRUTTURA_STRUTTURE
 
                             If Sostituzione.IdDopo > 0 Then
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.nonDefinito, Sostituzione.IdDopo, trovata)
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Sostituzione.IdDopo, trovata)
                             Else
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.opacoPrecalcolata, Math.Abs(Sostituzione.IdDopo), trovata)
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(Sostituzione.IdDopo), trovata)
                             End If
                             ' If trovata is False, the fields keep their initial values: an empty
                             ' name and U 0, which passes every positive limit.
@@ -1123,7 +1123,7 @@ Public Class clVerificheIncentivi
                                 Sz = Sostituzione.Area
                                 ' Example: 120 per m² capped to 80, percentage 0.5, area 100 m²
                                 ' gives 80 × 0.5 × 100 = 4000.
-                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura) * Sz
+                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) * Sz
                                 incentivoTotale_STR += Incentivo
                             Else
                                 ' Any failing structure sets SostituzioniPONTI. That adds the
@@ -1141,7 +1141,7 @@ Public Class clVerificheIncentivi
                             verso_STR = Nothing
 
 
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroCamera
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                             SostituzioniTRAN = True
                             Dim verso_STR As clProprietaProgetto.STRUTTURA_STRUTTURE
 
@@ -1180,7 +1180,7 @@ Public Class clVerificheIncentivi
                                 End If
 
                                 Sz = Sostituzione.Area
-                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroCamera) * Sz
+                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA) * Sz
                                 ' Only VetroCamera adds to the window total. Single and thick
                                 ' double glazing go through the wall branch into the opaque total.
                                 incentivoTotale_FINE += Incentivo
@@ -1197,13 +1197,13 @@ Public Class clVerificheIncentivi
                             verso_STR = Nothing
 
 
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroVert, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroSingolo, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.DoppioVetroMag7mm
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                             SostituzioniTAO = True
                             Dim verso_STR As clProprietaProgetto.STRUTTURA_STRUTTURE
                             If Sostituzione.IdDopo > 0 Then
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.nonDefinito, Sostituzione.IdDopo, trovata)
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Sostituzione.IdDopo, trovata)
                             Else
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.opacoPrecalcolata, Math.Abs(Sostituzione.IdDopo), trovata)
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(Sostituzione.IdDopo), trovata)
                             End If
 
                             If trovata Then
@@ -1239,7 +1239,7 @@ Public Class clVerificheIncentivi
 
                                 Sz = Sostituzione.Area
                                 ' Every type in this branch uses the MuroVert percentage.
-                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroVert) * Sz
+                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) * Sz
                                 incentivoTotale_STR += Incentivo
                             Else
                                 SostituzioniPONTI = True
@@ -1254,19 +1254,19 @@ Public Class clVerificheIncentivi
                             verso_STR = Nothing
 
                         ' UnknownTAO writes no row and sets no flag.
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.UnknownTAO
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PareteContrOpaca, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioOrizzOpaca
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                             SostituzioniTAO = True
                             Dim verso_STR As clProprietaProgetto.STRUTTURA_STRUTTURE
 
                             ' PiantoPiano is always looked up as solaio with the absolute IdDopo,
                             ' whatever its sign.
-                            If Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano Then
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.solaio, Math.Abs(Sostituzione.IdDopo), trovata)
+                            If Sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO Then
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Math.Abs(Sostituzione.IdDopo), trovata)
                             ElseIf Sostituzione.IdDopo > 0 Then
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.nonDefinito, Sostituzione.IdDopo, trovata)
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Sostituzione.IdDopo, trovata)
                             Else
-                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.opacoPrecalcolata, Math.Abs(Sostituzione.IdDopo), trovata)
+                                verso_STR = Me.progettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(Sostituzione.IdDopo), trovata)
                             End If
                             If trovata Then
                                 EpLimite = verso_STR.U
@@ -1302,7 +1302,7 @@ Public Class clVerificheIncentivi
                                 Sz = Sostituzione.Area
 
                                 ' All three types in this branch use the PiantoPiano percentage.
-                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano) * Sz
+                                Incentivo = costoSpecifico * CalcolaPercentualeIncentivo(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO) * Sz
                                 incentivoTotale_STR += Incentivo
                             Else
                                 SostituzioniPONTI = True
@@ -1327,14 +1327,14 @@ Public Class clVerificheIncentivi
 
         If Sostituzioni_Strutture_OK Then
             Select Case Scenario.TipoDiIntervento
-                Case Certificazione.Scenario.E_TIPO_REN.semplice_R1
+                Case Certificazione.Scenario.E_TIPO_REN.REN1
                     Call HTML_FineTabella(fileWriterVERIFICHE)
                     Call HTML_RigaDiTesto(fileWriterVERIFICHE, "Decreto interministeriale 16 febbraio 2016, intervento 1.A - art. 4, comma 1, lettera a")
                     Call HTML_HighlightsBox(fileWriterVERIFICHE, "<b>Soggetti che possono richiedere l’incentivo</b>:<br>
                                                              Amministrazioni Pubbliche o ESCo, su edifici di proprietà della PA.<br><br>
                                                              <b>Documentazione obbligatoria</b>:<br>
                                                              Ai fini della richiesta di incentivo è obbligatoria la redazione della diagnosi energetica precedente l’intervento e dell’attestato di prestazione energetica (APE) successiva")
-                Case Certificazione.Scenario.E_TIPO_REN.integrale_R2
+                Case Certificazione.Scenario.E_TIPO_REN.REN2
                     Call HTML_FineTabella(fileWriterVERIFICHE)
                     Call HTML_RigaDiTesto(fileWriterVERIFICHE, "Decreto interministeriale 16 febbraio 2016,  intervento 1.B - art. 4, comma 1, lettera b")
                     Call HTML_HighlightsBox(fileWriterVERIFICHE, "<b>Soggetti che possono richiedere l’incentivo</b>:<br>
@@ -1418,20 +1418,20 @@ Public Class clVerificheIncentivi
         Dim zona As Integer = Me.progettoCorrente.istanzaComune.ZonaClimatica_INDICE
 
         Select Case tipoStruttura
-            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroCamera
+            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                 For Each sostituzione As Certificazione.Sostituzione In Me.Scenario.Sostituzioni
-                    If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroVert _
-                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura _
-                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PareteContrOpaca _
-                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioOrizzOpaca _
-                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroSingolo _
-                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.DoppioVetroMag7mm _
-                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano Then
+                    If sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE _
+                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA _
+                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO _
+                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO _
+                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA _
+                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO _
+                        Or sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO Then
                         Return 0.55
                     End If
                 Next
                 Return 0.4
-            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PiantoPiano, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroVert, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.VetroSingolo, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PareteContrOpaca, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.DoppioVetroMag7mm, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SolaioOrizzOpaca
+            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                 Select Case zona
                     Case 4, 5
                         Return 0.5
@@ -1455,7 +1455,7 @@ Public Class clVerificheIncentivi
 
         Dim udm As String = ""
         Select Case Me.progettoCorrente.Classificazione
-            Case Is = clProgetto.E_CLASSIFICAZIONE.E1_1, clProgetto.E_CLASSIFICAZIONE.E1_2, clProgetto.E_CLASSIFICAZIONE.E1_3 : udm = "kWh/m²"
+            Case Is = clProgetto.E_CLASSIFICAZIONE.E_1_1, clProgetto.E_CLASSIFICAZIONE.E_1_2, clProgetto.E_CLASSIFICAZIONE.E_1_3 : udm = "kWh/m²"
             Case Else : udm = "kWh/m³"
         End Select
 
@@ -1616,10 +1616,10 @@ Public Class clVerificheIncentivi
         ' Lists every E_VERSO value except ambiente. The serraSolare line gets " o serra solare"
         ' appended.
         For Each VERSO_i As Integer In [Enum].GetValues(GetType(ClGlobal.E_VERSO))
-            If VERSO_i = ClGlobal.E_VERSO.ambiente Then Continue For
+            If VERSO_i = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then Continue For
 
             Dim stringa As String = ""
-            If VERSO_i = ClGlobal.E_VERSO.serraSolare Then stringa = " o serra solare"
+            If VERSO_i = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then stringa = " o serra solare"
 
             fileWriterINCENTIVI.WriteLine("<tr bgcolor='white'> ")
             fileWriterINCENTIVI.WriteLine("<td width='10%' align='left'><i>" & ClGlobal.VERSO_DaStringaAStringaAbbreviata(ClGlobal.VERSO_DaEnumAStringa(VERSO_i)) & ":</td> ")

@@ -1058,12 +1058,12 @@ Public Class clXLS_CarichiEstivi
             Select Case Disperdente.tipoStrutt
 
                 'Disperdenti Opache Verticali()
-                Case E_TIPO_STRUTTURA.disperdenteVerticale
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                     If Disperdente.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Esterno).ToLower Then boolOk = True
 
-                Case E_TIPO_STRUTTURA.disperdenteOrizzontale
-                Case E_TIPO_STRUTTURA.disperdenteTrasparente
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
+                Case E_TIPO_STRUTTURA.FINESTRA
 
             End Select
 
@@ -1123,7 +1123,7 @@ Public Class clXLS_CarichiEstivi
                 nCol += 1
 
                 Cella = get_XLS_AggiornaCella(nCol, nRiga)
-                If Disperdente.tipoStrutt = E_TIPO_STRUTTURA.disperdenteTrasparente Then
+                If Disperdente.tipoStrutt = E_TIPO_STRUTTURA.FINESTRA Then
                     sheet.Range(Cella).Text = "-"
                     sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
                 Else
@@ -1231,14 +1231,14 @@ Public Class clXLS_CarichiEstivi
             Select Case Disperdente.tipoStrutt
 
                 'Disperdenti Opache Verticali()
-                Case E_TIPO_STRUTTURA.disperdenteVerticale
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                     If Disperdente.Verso.ToLower = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Esterno).ToLower Then boolOk = True
 
                 ' Horizontal elements and internal walls are listed when they face outward, or
                 ' when Verso_SerraSolare or Verso_ZNR is set. Transparent elements are never
                 ' listed here.
-                Case E_TIPO_STRUTTURA.disperdenteOrizzontale, E_TIPO_STRUTTURA.disperdentePareteInterna
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
 
                     Select Case Disperdente.Verso.ToLower
                         Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Esterno).ToLower
@@ -1247,7 +1247,7 @@ Public Class clXLS_CarichiEstivi
                             If Disperdente.Verso_SerraSolare OrElse Disperdente.Verso_ZNR Then boolOk = True
                     End Select
 
-                Case E_TIPO_STRUTTURA.disperdenteTrasparente
+                Case E_TIPO_STRUTTURA.FINESTRA
 
             End Select
 
@@ -1319,7 +1319,7 @@ Public Class clXLS_CarichiEstivi
                 nCol += 1
 
                 Cella = get_XLS_AggiornaCella(nCol, nRiga)
-                If Disperdente.tipoStrutt = E_TIPO_STRUTTURA.disperdenteTrasparente Then
+                If Disperdente.tipoStrutt = E_TIPO_STRUTTURA.FINESTRA Then
                     sheet.Range(Cella).Text = "-"
                     sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
                 Else
@@ -1332,7 +1332,7 @@ Public Class clXLS_CarichiEstivi
                 ' Peso is shown only for horizontal elements and internal walls. Other kinds get
                 ' "-".
                 Select Case Disperdente.tipoStrutt
-                    Case E_TIPO_STRUTTURA.disperdenteOrizzontale, E_TIPO_STRUTTURA.disperdentePareteInterna
+                    Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                         sheet.Range(Cella).NumberFormat = "#,##0.0"
                         sheet.Range(Cella).Number = outPRO_C.Peso
                     Case Else

@@ -40,7 +40,7 @@ Partial Public Class ctrApeHtml
         Dim lombardia As Boolean = ClGlobal.prog.IsLombardia
         Dim emiliaromagna As Boolean = ClGlobal.prog.IsEmiliaRomagna
         Dim isbolzano As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.TRENTINO_ALTO_ADIGE
-        Dim CalabriaSicilia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.ABRUZZO_CALABRIA_SICILIA
+        Dim CalabriaSicilia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Calabria
         Dim isVeneto As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.VENETO
         Dim puglia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.PUGLIA
         ' Leg90 marks the AQE models, and most page checks below run for only one side of this
@@ -116,7 +116,7 @@ Partial Public Class ctrApeHtml
 
             For i As Integer = 0 To scenari.Count - 1
                 'qui va gestita anche la eventuale condizione di scenario che è pari alla sola impiantistica o parametri invarianti (ossia non option), ma ne facciamo a meno
-                If scenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.NULL Then Continue For
+                If scenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.NONASSEGNATO Then Continue For
                 ' An empty ClasseGLOBALE2 is taken as a scenario that was never calculated, so
                 ' its energy index is not compared.
                 If String.IsNullOrEmpty(scenari(i).ClasseGLOBALE2) Then
@@ -388,7 +388,7 @@ Partial Public Class ctrApeHtml
             End If
 
             'BUG-7631 Scheda Edifici Scolastici dismessa ANIT. Prima scheda non parlante funzionante di riferimento: Cened++ 1.4b
-            If (IsNothing(Me.istanzaAPE.pagina1.codiceScuola) OrElse Me.istanzaAPE.pagina1.codiceScuola.Trim = "") AndAlso Not ClGlobal.prog.IsLombardia AndAlso outputXML.Classificazione = clProgetto.E_CLASSIFICAZIONE.E7 AndAlso Not Leg90 Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("codiceScuola", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))
+            If (IsNothing(Me.istanzaAPE.pagina1.codiceScuola) OrElse Me.istanzaAPE.pagina1.codiceScuola.Trim = "") AndAlso Not ClGlobal.prog.IsLombardia AndAlso outputXML.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_7 AndAlso Not Leg90 Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("codiceScuola", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))
 
             'controllo i sub catastali per quantificarne il numero
             If IsNothing(Me.istanzaAPE.pagina1.comuneCatastale) OrElse Me.istanzaAPE.pagina1.comuneCatastale.Trim = "" Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("comuneCatastale", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))

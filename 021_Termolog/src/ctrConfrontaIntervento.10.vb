@@ -147,7 +147,7 @@ Partial Public Class ctrConfrontaIntervento
         ListaIdDopo2.Clear()
         ' The limit depends only on the project's climate zone, so it is computed once for every
         ' window in the loop.
-        Dim U As Double = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+        Dim U As Double = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
         Dim PercorsoOggetti As String = Programma.Get_PercorsoStruttureConfronta()
         For I = 0 To cmbPrima.Items.Count - 1
             If cmbPrima.Items(I) IsNot cmbPrima.SelectedItem AndAlso Not chkTutteFinestre.Checked Then
@@ -203,7 +203,7 @@ Partial Public Class ctrConfrontaIntervento
             ' written when the loop exits.
             If U = 0 Then
                 Using FRM As New frmConfronta_Uutente
-                    FRM.TextBox1.Text = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                    FRM.TextBox1.Text = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
                     If FRM.ShowDialog() = DialogResult.OK Then
                         U = CDbl(FRM.TextBox1.Text)
                     Else
@@ -332,25 +332,25 @@ Partial Public Class ctrConfrontaIntervento
         Select Case Strutture_SimulaCmbTipo()
             Case E_CMBTIPO.Parete
                 Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Parete
-                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
 
             Case E_CMBTIPO.Copertura
                 Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
-                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Porta
                 Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Porta
-                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Pavimento
                 Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Pavimento
                 ' Each combo type maps to its own incentive category: Pavimento uses TERRENO,
                 ' Soffitto uses Solaio, Cassonetto uses cassonettotapparella.
-                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.TERRENO, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Cassonetto
                 Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
-                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.cassonettotapparella, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
             Case E_CMBTIPO.Soffitto
                 Precalc.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Soffitto
-                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
+                Precalc.U = clVerificheIncentivi.ULimite_ContoTermico(certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO, Comune.DaIndexAZona(pProgettoCorrente.istanzaComune.ZonaClimatica_INDICE).ToUpper)
         End Select
         Precalc.Capacita = CSng(ListaCPrima(cmbPrima.SelectedIndex))
         Precalc.Yie = Precalc.U / 2
@@ -388,7 +388,7 @@ Partial Public Class ctrConfrontaIntervento
         Dim AccuCaldaia As Integer = -1
         For i = 0 To pEdificio.Accumuli.Count - 1
             If pEdificio.Accumuli(i).Stato = pStatoImpianto Then
-                If pEdificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Caldaia Then
+                If pEdificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Puffer Then
                     AccuCaldaia = i
                     Exit For
                 End If

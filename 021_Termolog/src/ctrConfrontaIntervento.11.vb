@@ -267,7 +267,7 @@ Partial Public Class ctrConfrontaIntervento
             Return
         End If
 
-        Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.FINESTRA_DATI, lblProgetto.Tag, False)
+        Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Progettista, lblProgetto.Tag, False)
 
 
     End Sub
@@ -315,7 +315,7 @@ Partial Public Class ctrConfrontaIntervento
         ' Only for VoceComputo: find the replaced structure by id. minterno becomes True when it
         ' faces a heated space. The first match ends the search, and with no match minterno stays
         ' False.
-        If Sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VoceComputo Then
+        If Sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
 
             For index As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(index).id = Sostituzione.IdPrima Then

@@ -221,7 +221,7 @@ Partial Public Class ctrConfrontaIntervento
         Dim ListaDescrizione As String
 
         'Struttura opaca
-        If pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.SOSTITUISCI_STRUTTURA_OPACA OrElse pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.SOSTITUISCI_STRUTTURA_OPACA_ZNR Then
+        If pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
             Dim AzioneIntervento As E_AZIONE_INTERVENTO
             ' The combo index is cast straight to E_AZIONE_INTERVENTO, so the order of the items
             ' in cmbEstensione must match the order of the enum values.
@@ -230,11 +230,11 @@ Partial Public Class ctrConfrontaIntervento
             ' Projects with neither SuperBonus nor SoloBonusFiscali always use CAPPOTTO, whatever
             ' the combo shows. As a result they never store an exposure list.
             If pProgettoCorrente.SuperBonus = False AndAlso pProgettoCorrente.SoloBonusFiscali = False Then
-                AzioneIntervento = E_AZIONE_INTERVENTO.CAPPOTTO
+                AzioneIntervento = E_AZIONE_INTERVENTO.Tutto
             End If
 
             Dim estensione As List(Of String) = Nothing
-            If AzioneIntervento = E_AZIONE_INTERVENTO.CAPPOTTO Then
+            If AzioneIntervento = E_AZIONE_INTERVENTO.Tutto Then
                 ' CAPPOTTO covers the whole extent, so the stored exposure list is cleared and
                 ' estensione stays Nothing.
                 Sostituzione.Estensione = Nothing
@@ -242,7 +242,7 @@ Partial Public Class ctrConfrontaIntervento
                 If IsNothing(Sostituzione.Estensione) Then Sostituzione.Estensione = New List(Of String)
 
                 estensione = New List(Of String)
-                If AzioneIntervento = E_AZIONE_INTERVENTO.PARZIALE Then
+                If AzioneIntervento = E_AZIONE_INTERVENTO.Esposizione Then
                     If chkEsposizioneN.Checked = True And Not Sostituzione.Estensione.Contains("N") Then Sostituzione.Estensione.Add("N")
                     If chkEsposizioneNE.Checked = True And Not Sostituzione.Estensione.Contains("NE") Then Sostituzione.Estensione.Add("NE")
                     If chkEsposizioneE.Checked = True And Not Sostituzione.Estensione.Contains("E") Then Sostituzione.Estensione.Add("E")
@@ -263,7 +263,7 @@ Partial Public Class ctrConfrontaIntervento
                 ' An empty selection is handled like a full coat, not like zero area. Passing
                 ' Nothing tells the calculation not to filter.
                 If estensione.Count = 0 Then
-                    AzioneIntervento = E_AZIONE_INTERVENTO.CAPPOTTO
+                    AzioneIntervento = E_AZIONE_INTERVENTO.Tutto
                     estensione = Nothing
                 End If
             End If
@@ -307,10 +307,10 @@ Partial Public Class ctrConfrontaIntervento
 
         ' Only opaque walls pass their counted element number to the costs. Other opaque types and
         ' ZNR fall into the final branch, which uses NrElementi = 1.
-        If pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.SOSTITUISCI_STRUTTURA_OPACA AndAlso pSostituzione.TipoStruttura = E_TIPO_STRUTTURAS.PARETE Then
+        If pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso pSostituzione.TipoStruttura = E_TIPO_STRUTTURAS.E_PARETE Then
             CtrConfronta_Costi1.CostoIntervento.Quantita = AREA_CONFRONTA
             CtrConfronta_Costi1.CostoIntervento.NrElementi = NumSost
-        ElseIf pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.PELLICOLE_SOLARI Then 'imposto Costo del rinnovabile
+        ElseIf pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_PELLICOLE Then 'imposto Costo del rinnovabile
 
             'recupero gli ID dalla pagina di selezione 'Non considera le note il check della pagina
             Dim lst As List(Of Integer) = ctrIntervento_PellicoleSolari1.CalcolaIntervento
@@ -319,7 +319,7 @@ Partial Public Class ctrConfrontaIntervento
             Call clCollezioneDispersioni_11300.Calcola_AREA_FINESTRE_CONFRONTA(ClGlobal.edificio, pGUID_UI_o_EDIFICIO_o_EI, ClGlobal.prog, ClGlobal.File_DB, AREA_CONFRONTA, NumSost, NumNonSost, pGUID_UI_o_EDIFICIO_o_EI <> pEdificio.GUID, lst)
             CtrConfronta_Costi1.CostoIntervento.Quantita = AREA_CONFRONTA
             CtrConfronta_Costi1.CostoIntervento.NrElementi = NumSost
-        ElseIf pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.COLONNINE_SERRANDE Then 'imposto Costo del rinnovabile
+        ElseIf pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then 'imposto Costo del rinnovabile
 
             ' A Nothing list means every window. The same applies when "all" is checked or nothing
             ' is ticked, so an empty tick list never yields zero area.
@@ -339,7 +339,7 @@ Partial Public Class ctrConfrontaIntervento
             Call clCollezioneDispersioni_11300.Calcola_AREA_FINESTRE_CONFRONTA(ClGlobal.edificio, pGUID_UI_o_EDIFICIO_o_EI, ClGlobal.prog, ClGlobal.File_DB, AREA_CONFRONTA, NumSost, NumNonSost, pGUID_UI_o_EDIFICIO_o_EI <> pEdificio.GUID, nuovo)
             CtrConfronta_Costi1.CostoIntervento.Quantita = AREA_CONFRONTA
             CtrConfronta_Costi1.CostoIntervento.NrElementi = NumSost
-        ElseIf pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.SOSTITUISCI_INFISSI_PORTE Then 'imposto Costo del rinnovabile
+        ElseIf pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_CHIUSURE Then 'imposto Costo del rinnovabile
 
             Dim nuovo As List(Of Integer) = Nothing
 
@@ -366,7 +366,7 @@ Partial Public Class ctrConfrontaIntervento
         CtrConfronta_Costi1.New_Load()
         CtrConfronta_Costi1.Calcola()
 
-        If pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.SOSTITUISCI_STRUTTURA_OPACA_ZNR Then
+        If pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
             'Refresh della ZNR
             ctrIntervento_ZNR.Registra()
             ctrIntervento_ZNR.IDStruttura = ListaIdPrima.Item(cmbPrima.SelectedIndex)
@@ -385,14 +385,14 @@ Partial Public Class ctrConfrontaIntervento
         Dim nn As Integer
         ' CAPPOTTO with no exposure list measures the full extent, so a structure counts as used
         ' if any of its area exists. This also applies when the current simulation is partial.
-        Strutture_Calcola_U_e_AREA_CONFRONTA(IDStru, TIPO_STRUTTURA, c, s, ns, nn, pGUID_UI_o_EDIFICIO_o_EI <> pEdificio.GUID, E_AZIONE_INTERVENTO.CAPPOTTO)
+        Strutture_Calcola_U_e_AREA_CONFRONTA(IDStru, TIPO_STRUTTURA, c, s, ns, nn, pGUID_UI_o_EDIFICIO_o_EI <> pEdificio.GUID, E_AZIONE_INTERVENTO.Tutto)
 
         Return s > 0
     End Function
     Private Sub Strutture_Calcola_U_e_AREA_CONFRONTA(ByVal IDStru As Integer, ByVal TIPO_STRUTTURA As Integer, ByRef U As Single, ByRef Area As Single, ByRef NumSost As Integer, ByRef NumNonSost As Integer, ByVal ForzaSoloUnaUI As Boolean, Modo As E_AZIONE_INTERVENTO, Optional lista As List(Of String) = Nothing)
         On Error Resume Next
         'ByRef: Ricavati_Strutture e Vetri
-        clCollezioneDispersioni_11300.Calcola_U_e_AREA_CONFRONTA(pGUID_UI_o_EDIFICIO_o_EI, IDStru, TIPO_STRUTTURA, U, Area, NumSost, NumNonSost, ForzaSoloUnaUI, Modo, lista, pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.SOSTITUISCI_STRUTTURA_OPACA_ZNR)
+        clCollezioneDispersioni_11300.Calcola_U_e_AREA_CONFRONTA(pGUID_UI_o_EDIFICIO_o_EI, IDStru, TIPO_STRUTTURA, U, Area, NumSost, NumNonSost, ForzaSoloUnaUI, Modo, lista, pSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR)
     End Sub
 
     Function Salva() As Boolean

@@ -254,31 +254,31 @@ Partial Public Class ctrConfrontaIntervento
         Select Case index
             Case E_CMBTIPO.Parete
                 retVal.Text = My.Resources.Parete
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
             Case E_CMBTIPO.Copertura
                 retVal.Text = My.Resources.Copertura
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
             Case E_CMBTIPO.Porta
                 retVal.Text = My.Resources.Porta
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
             Case E_CMBTIPO.Pavimento
                 retVal.Text = My.Resources.Pavimento
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
             Case E_CMBTIPO.Soffitto
                 retVal.Text = My.Resources.Soffitto
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
             Case E_CMBTIPO.Struttura_verso_terreno
                 retVal.Text = My.Resources.Struttura_verso_terreno
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Struttura_verso_terreno
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
             Case E_CMBTIPO.Serramento
                 retVal.Text = My.Resources.Serramento
                 retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
             Case E_CMBTIPO.Ponte_termico
                 retVal.Text = My.Resources.PonteTermico
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_Termico
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
             Case E_CMBTIPO.Cassonetto
                 retVal.Text = My.Resources.Cassonetto
-                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                retVal.Campo1 = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
         End Select
 
         Return retVal

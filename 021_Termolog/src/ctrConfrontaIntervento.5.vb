@@ -394,17 +394,17 @@ Partial Public Class ctrConfrontaIntervento
         listaEstensione.BeginUpdate()
         listaEstensione.Items.Clear()
         Select Case quale
-            Case Sostituzione.E_AZIONE_INTERVENTO.Orientamento
+            Case Sostituzione.E_AZIONE_INTERVENTO.Esposizione
                 ' Eight orientations plus "-".
                 Dim lista() As String = {"N", "S", "E", "W", "NE", "NW", "SE", "SW", "-"}
                 listaEstensione.Items.AddRange(lista)
 
-            Case Sostituzione.E_AZIONE_INTERVENTO.GruppoTecnologico
+            Case Sostituzione.E_AZIONE_INTERVENTO.Gruppo
                 ' GruppiPresenti must be set before this call. If it is Nothing, this statement is
                 ' skipped and the list stays empty.
                 listaEstensione.Items.AddRange(Me.GruppiPresenti.ToArray)
 
-            Case Sostituzione.E_AZIONE_INTERVENTO.AltezzaDaTerra
+            Case Sostituzione.E_AZIONE_INTERVENTO.Selezione
             'non serve
             Case Sostituzione.E_AZIONE_INTERVENTO.Colore
                 ' Three colour classes, from light to dark.

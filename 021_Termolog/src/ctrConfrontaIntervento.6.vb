@@ -29,13 +29,13 @@ Partial Public Class ctrConfrontaIntervento
         cmbTipoIntervento.SelectedIndex = -1
 
         Select Case pSostituzione.Tipo
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Nessuna, Sostituzione.E_TIPO_SOSTITUZIONES.PPNerr
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNO, Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                 Me.initCmbTipoStrutture()
                 cmbTipo.SelectedIndex = 0 ' chiamo la CmbTipo_Indexchanged
 
                 cmbTipoIntervento.SelectedIndex = 0
 
-                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PPNerr Then
+                If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
                     ' The ZNR control is created and filled before cmbTipoIntervento moves from 0
                     ' to 1.
                     Me.creaControlloZNR()
@@ -60,7 +60,7 @@ Partial Public Class ctrConfrontaIntervento
                     cmbColore.SelectedIndex = 3 ' grigio di default
                 End If
                 ' Colour and options are offered only in REN scenarios.
-                cmbColore.Visible = TipoREN = Scenario.E_TIPO_REN.REN
+                cmbColore.Visible = TipoREN = Scenario.E_TIPO_REN.REN1
 
                 chkCalcolaArea.Checked = Sostituzione.CambiaArea
                 txtVarAreaDisperdente.Text = Sostituzione.NuovaArea
@@ -73,12 +73,12 @@ Partial Public Class ctrConfrontaIntervento
                 chkTutteFinestre.Checked = False
                 chkTutteFinestre.Visible = False
 
-                btnOpzioni.Visible = TipoREN = Scenario.E_TIPO_REN.REN
+                btnOpzioni.Visible = TipoREN = Scenario.E_TIPO_REN.REN1
 
                 ' Without SuperBonus or SoloBonusFiscali, the extent is forced to all structures.
                 ' This writes into the saved intervention itself, not only into the combo below.
                 If pProgettoCorrente.SuperBonus = False AndAlso pProgettoCorrente.SoloBonusFiscali = False Then
-                    Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.TUTTE_LE_STRUTTURE
+                    Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto
                 End If
                 ' The enum value is the combo index, so the E_AZIONE_INTERVENTO order must match
                 ' the cmbEstensione item order.
@@ -92,7 +92,7 @@ Partial Public Class ctrConfrontaIntervento
                 End Select
                 ' Thermal bridges and PPNerr cannot be extended by orientation. This also clears a
                 ' check set just above for PER_GRUPPI_DI_ORIENTAMENTO.
-                If Sostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.PONTI_TERMICI OrElse pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PPNerr Then
+                If Sostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PONTE OrElse pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
                     chkPerOrientamento.Enabled = False
                     chkPerOrientamento.Checked = False
                 Else
@@ -104,7 +104,7 @@ Partial Public Class ctrConfrontaIntervento
                 Me.listaEstensione.Items.Clear()
                 If Sostituzione.Estensione IsNot Nothing Then
                     Me.Strutture_RiempiComboEstensione(Sostituzione.EstensioneIntervento)
-                    If Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.PER_GRUPPI_DI_ORIENTAMENTO Then
+                    If Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Esposizione Then
                         chkEsposizioneN.Checked = Sostituzione.Estensione.Contains("N")
                         chkEsposizioneNE.Checked = Sostituzione.Estensione.Contains("NE")
                         chkEsposizioneE.Checked = Sostituzione.Estensione.Contains("E")
@@ -129,7 +129,7 @@ Partial Public Class ctrConfrontaIntervento
 
                 ' Window cost fields apply to window structures and also to every SerramentiVetro
                 ' scenario, whatever the structure type.
-                CtrConfronta_Costi1.Serramento = pSostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.SERRAMENTI OrElse TipoREN = Scenario.E_TIPO_REN.SerramentiVetro
+                CtrConfronta_Costi1.Serramento = pSostituzione.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA OrElse TipoREN = Scenario.E_TIPO_REN.REN2
                 CtrConfronta_Costi1.TipoStruttura = Sostituzione.TipoStruttura
                 CtrConfronta_Costi1.Tipo = Sostituzione.Tipo
                 CtrConfronta_Costi1.Sostituzione = Sostituzione
@@ -141,23 +141,23 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.New_Load()
 
                 Select Case pSostituzione.TipoStruttura
-                    Case Sostituzione.E_TIPO_STRUTTURAS.SERRAMENTI
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         Strutture_SetCmbTipo(E_CMBTIPO.Serramento)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.PONTI_TERMICI
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                         Strutture_SetCmbTipo(E_CMBTIPO.Ponte_termico)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.STRUTTURE_VERSO_TERRENO
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                         Strutture_SetCmbTipo(E_CMBTIPO.Struttura_verso_terreno)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.PARETI
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                         Strutture_SetCmbTipo(E_CMBTIPO.Parete)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.COPERTURE
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                         Strutture_SetCmbTipo(E_CMBTIPO.Copertura)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.PORTE
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                         Strutture_SetCmbTipo(E_CMBTIPO.Porta)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTI
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                         Strutture_SetCmbTipo(E_CMBTIPO.Pavimento)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.SOFFITTI
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                         Strutture_SetCmbTipo(E_CMBTIPO.Soffitto)
-                    Case Sostituzione.E_TIPO_STRUTTURAS.CASSONETTI
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                         Strutture_SetCmbTipo(E_CMBTIPO.Cassonetto)
                 End Select
 
@@ -206,7 +206,7 @@ Partial Public Class ctrConfrontaIntervento
                 End If
                 ctrTabellaCommi.Visible = False				' parte aggiunta per Abruzzo Marche
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Generatore
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                 ' The storage box is checked exactly when a storage GUID is saved.
                 Me.chkAccumuloGeneratore.Checked = Not String.IsNullOrEmpty(pSostituzione.GUIDAccumulo)
 
@@ -222,10 +222,10 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.IMPIANTI)
+                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.Tutte)
                 ctrTabellaCommi.Visible = False
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermico
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                 cmbTipoIntervento.SelectedIndex = 8
 
                 Me.EliminaControlli_Solare()
@@ -259,10 +259,10 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.CostoIntervento.NrElementi = pSostituzione.NumeroBatterie
                 CtrConfronta_Costi1.New_Load()
 
-                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.IMPIANTI)
+                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.Tutte)
                 ctrTabellaCommi.Visible = False
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Valvole
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                 cmbTipoIntervento.SelectedIndex = 9
 
                 Me.creaControlloValvole()
@@ -279,10 +279,10 @@ Partial Public Class ctrConfrontaIntervento
                 chkLimitatore.Checked = pSostituzione.LimitaT
                 txtLimite.Text = pSostituzione.LimitaTValore
 
-                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.IMPIANTI)
+                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.Tutte)
                 ctrTabellaCommi.Visible = False
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Ventilazione
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                 cmbTipoIntervento.SelectedIndex = 10
 
                 ' An empty or missing saved ventilation leaves the zone's collection as it is, so
@@ -290,7 +290,7 @@ Partial Public Class ctrConfrontaIntervento
                 If Not String.IsNullOrEmpty(Sostituzione.VentilazioneGenerale) Then
                     pLocalePerVentilazioneDiZona.collVentilazione_Servizi.FromXML(Sostituzione.VentilazioneGenerale)
                 End If
-                CtrVentilazione1.NewLoad(pZonaPerVentilazione, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Tutte, pLocalePerVentilazioneDiZona)
+                CtrVentilazione1.NewLoad(pZonaPerVentilazione, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, pLocalePerVentilazioneDiZona)
 
                 CtrConfronta_Costi1.Sostituzione = Sostituzione
                 CtrConfronta_Costi1.Tipo = pSostituzione.Tipo
@@ -301,7 +301,7 @@ Partial Public Class ctrConfrontaIntervento
 
             ' This branch sets only the combo. The costs control is not reloaded here, yet it
             ' stays visible below, showing its last loaded state.
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Centralina
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
                 cmbTipoIntervento.SelectedIndex = 11
 
             Case Sostituzione.E_TIPO_SOSTITUZIONES.Relamping
@@ -329,7 +329,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Assorbimento
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                 cmbTipoIntervento.SelectedIndex = 5
 
                 CtrConfronta_Costi1.Sostituzione = Sostituzione
@@ -339,7 +339,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.PellicoleSolari
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                 cmbTipoIntervento.SelectedIndex = 2
 
                 Me.creaControlloPellicoleSolari()
@@ -353,14 +353,14 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.SchermatureSolari
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                 cmbTipoIntervento.SelectedIndex = 3
 
 
                 Me.CtrConfronta_Schermature1.New_Load(Sostituzione.Schermatura)
                 ' Estensione being Nothing also counts as "all". Then the OrElse in the loop below
                 ' never evaluates Estensione.Contains, so a missing list never reaches Contains.
-                chkSchermatureTutte.Checked = Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.TUTTE_LE_STRUTTURE OrElse Sostituzione.Estensione Is Nothing
+                chkSchermatureTutte.Checked = Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto OrElse Sostituzione.Estensione Is Nothing
                 ListViewSerramentiSchermature.Visible = Not chkSchermatureTutte.Checked
                 LinkSelezionaSchermature.Visible = Not chkSchermatureTutte.Checked
                 LinkDeselezionaSchermature.Visible = Not chkSchermatureTutte.Checked
@@ -376,16 +376,16 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.IMPIANTI)
+                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.Tutte)
                 ctrTabellaCommi.Visible = False
 
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Chiusure
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                 cmbTipoIntervento.SelectedIndex = 18
 
 
                 Me.CtrConfronta_Chiusure1.New_Load(Sostituzione.Chiusura)
-                chkChiusureTutte.Checked = Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.TUTTE_LE_STRUTTURE OrElse Sostituzione.Estensione Is Nothing
+                chkChiusureTutte.Checked = Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto OrElse Sostituzione.Estensione Is Nothing
                 ListViewSerramentiChiusure.Visible = Not chkChiusureTutte.Checked
                 LinkSelezionaChiusure.Visible = Not chkChiusureTutte.Checked
                 LinkDeselezionaChiusure.Visible = Not chkChiusureTutte.Checked
@@ -401,10 +401,10 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.IMPIANTI)
+                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.Tutte)
                 ctrTabellaCommi.Visible = False
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.EnergyManager
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                 cmbTipoIntervento.SelectedIndex = 7
 
                 CtrConfronta_Costi1.Sostituzione = Sostituzione
@@ -415,7 +415,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.New_Load()
 
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.OttimizzazioneROMU
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                 cmbTipoIntervento.SelectedIndex = 6
 
                 CtrConfronta_Costi1.Sostituzione = Sostituzione
@@ -426,7 +426,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.New_Load()
 
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.SchedulingBACS
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                 cmbTipoIntervento.SelectedIndex = 13
 
 
@@ -442,11 +442,11 @@ Partial Public Class ctrConfrontaIntervento
                 ' Calculation runs after CtrBACS1 and the costs control are both loaded.
                 Me.BACS_Calcola()
 
-                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.IMPIANTI)
+                ctrTabellaCommi.New_Load(pSostituzione.Tipo, Sostituzione.E_TIPO_STRUTTURAS.Tutte)
                 ctrTabellaCommi.Visible = False
 
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.PortaRicaricaColonnina
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                 cmbTipoIntervento.SelectedIndex = 15
 
                 Me.creaControlloColonnine()
@@ -461,7 +461,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.Barriere
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                 cmbTipoIntervento.SelectedIndex = 16
 
                 Me.creaControlloBarriere()
@@ -475,7 +475,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.PareteMassi
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
                 cmbTipoIntervento.SelectedIndex = 17
 
                 ' The full path is kept in Tag while the label shows only the file name. An empty
@@ -492,7 +492,7 @@ Partial Public Class ctrConfrontaIntervento
         End Select
 
         ' The costs panel is hidden only for PareteMassi, which has no cost load above.
-        CtrConfronta_Costi1.Visible = pSostituzione.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.PareteMassi
+        CtrConfronta_Costi1.Visible = pSostituzione.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
         txtDescrizioneSostituzione.Text = pSostituzione.Descrizione
 
         '---------------------------------------------------------------------

@@ -47,7 +47,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.Registra()
 
                 pSostituzione.StatoImpianto = pStatoImpianto
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_Coppia_SolareTermicoFoto
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.NumeroBatterie = CtrConfronta_Costi1.CostoIntervento.NrElementi
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
@@ -55,13 +55,13 @@ Partial Public Class ctrConfrontaIntervento
                 ' The battery count and unit cost are kept only for the battery subtype when the
                 ' photovoltaic control reports a battery. Otherwise both are zeroed on the
                 ' measure's cost, not on the cost control's.
-                If pSostituzione.SottoTipo <> Sostituzione.E_SOTTOTIPO.Batteria OrElse Not ctrIntervento_SolFoto1.haBatteria Then
+                If pSostituzione.SottoTipo <> Sostituzione.E_SOTTOTIPO.SolareFoto OrElse Not ctrIntervento_SolFoto1.haBatteria Then
                     pSostituzione.NumeroBatterie = 0
                     pSostituzione.CostoIntervento.CostoElemento = 0
                 End If
 
             Case E_PASSO.SCHEDULING
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SchedulingBasato_ISO_DIS_52016
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
 
                 ' The schedule is written to a file in the temp folder whose name is derived from
                 ' the scenario GUID, so each compared scenario has its own file.
@@ -118,26 +118,26 @@ Partial Public Class ctrConfrontaIntervento
 
                 If ctrIntervento_Relamping1 IsNot Nothing Then ctrIntervento_Relamping1.Registra()
 
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_ComandiIIluminazioneSensoriPresenza
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.ELIMINAZIONE_SERRE_SOLARI
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EliminaSerreSolari
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
             Case E_PASSO.VENTILAZIONE_MECCANICA
                 ' The ventilation control writes into the zone-ventilation room object, which is
                 ' then stored on the measure as XML.
                 CtrVentilazione1.Registra(pLocalePerVentilazioneDiZona)
                 pSostituzione.VentilazioneGenerale = pLocalePerVentilazioneDiZona.collVentilazione_Servizi.ToXML()
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_Ventilazione
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.AGGIUNTA_VALVOLE
                 pSostituzione.fileValvoleRegolazione = pfileValvoleRegolazione
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_Valvole
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
@@ -155,7 +155,7 @@ Partial Public Class ctrConfrontaIntervento
                 ctrSCENARIO_RISC.RegistraDB_OpzioniGenerazione_Priorita()
 
 
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                 pSostituzione.StatoImpianto = pStatoImpianto
                 pSostituzione.StatoGeneratori = pStatoGeneratori
                 ' Descriptions are looked up by GUID among the building's thermal plants. If a
@@ -174,9 +174,9 @@ Partial Public Class ctrConfrontaIntervento
                     chkEliminaStruttura.Checked = False
                 End If
 
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Upgrade
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                 If pPasso = E_PASSO.SOSTITUZIONE_STRUTTURA_ZNR Then
-                    pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UpgradeZNR
+                    pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                 End If
 
                 ' The id lists are indexed in parallel with the combo items, so the same
@@ -208,9 +208,9 @@ Partial Public Class ctrConfrontaIntervento
                     Dim s As clProprietaProgetto.STRUTTURA_STRUTTURE
 
                     If pSostituzione.IdPrima > 0 Then
-                        s = prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.Orizzontali, pSostituzione.IdPrima, False)
+                        s = prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, pSostituzione.IdPrima, False)
                     Else
-                        s = prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.OrizzontaliZNR, Math.Abs(pSostituzione.IdPrima), False)
+                        s = prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(pSostituzione.IdPrima), False)
                     End If
 
                     ' This only warns. The measure is still saved with the structure as it is.
@@ -248,7 +248,7 @@ Partial Public Class ctrConfrontaIntervento
                 ' adjoining building never changes the heat-loss area, whatever the checkbox says.
                 ' The search stops at the first matching id.
                 Dim Bypassa As Boolean = False
-                If Sostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Upgrade Then
+                If Sostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                     For I As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
                         If pProgettoCorrente.IstanzaProprieta.gb_Strutture(I).id = Sostituzione.IdPrima Then
                             If pProgettoCorrente.IstanzaProprieta.gb_Strutture(I).verso = "Locale interno alla zona" OrElse
@@ -281,14 +281,14 @@ Partial Public Class ctrConfrontaIntervento
                 End If
                 ' An integral measure carries no extent list. The esposizione value leaves
                 ' Estensione as it is, and every other value rebuilds it.
-                If Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.integrale Then
+                If Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                     Sostituzione.Estensione = Nothing
                 Else
                     If Sostituzione.EstensioneIntervento <> Sostituzione.E_AZIONE_INTERVENTO.esposizione Then
                         Sostituzione.Estensione = New List(Of String)
                         ' Partial-by-orientation collects the compass directions in fixed order.
                         ' Any other partial value collects the checked entries of listaEstensione.
-                        If Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.parziale_esposizione Then
+                        If Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Esposizione Then
                             If chkEsposizioneN.Checked Then Sostituzione.Estensione.Add("N")
                             If chkEsposizioneNE.Checked Then Sostituzione.Estensione.Add("NE")
                             If chkEsposizioneE.Checked Then Sostituzione.Estensione.Add("E")
@@ -307,7 +307,7 @@ Partial Public Class ctrConfrontaIntervento
                         ' An empty selection falls back to integral, so an empty list is never
                         ' stored.
                         If Sostituzione.Estensione.Count = 0 Then
-                            Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.integrale
+                            Sostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto
                             Sostituzione.Estensione = Nothing
                         End If
                     End If
@@ -319,7 +319,7 @@ Partial Public Class ctrConfrontaIntervento
 
 
             Case E_PASSO.SOSTITUZIONE_POMPE
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UpgradePompe
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
 
                 pSostituzione.Ausiliari_Funzionamento = CtrIMPIANTO_Distribuzione_FabbEl1.Funzionamento
                 pSostituzione.Ausiliari_Potenza = CtrIMPIANTO_Distribuzione_FabbEl1.Potenza
@@ -329,12 +329,12 @@ Partial Public Class ctrConfrontaIntervento
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.SCHERMATURE_MOBILI
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_dispositivi_mobili_di_schermatura
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                 CtrConfronta_Schermature1.Registra()
                 ' Ticking "all" or checking no window both mean integral. Otherwise the checked
                 ' items' Names become the extent.
-                pSostituzione.EstensioneIntervento = IIf(chkSchermatureTutte.Checked OrElse ListViewSerramentiSchermature.CheckedItems.Count = 0, Sostituzione.E_AZIONE_INTERVENTO.integrale, Sostituzione.E_AZIONE_INTERVENTO.esposizione)
-                If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.integrale Then
+                pSostituzione.EstensioneIntervento = IIf(chkSchermatureTutte.Checked OrElse ListViewSerramentiSchermature.CheckedItems.Count = 0, Sostituzione.E_AZIONE_INTERVENTO.Tutto, Sostituzione.E_AZIONE_INTERVENTO.esposizione)
+                If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                     pSostituzione.Estensione = Nothing
                 Else
                     pSostituzione.Estensione = New List(Of String)
@@ -347,12 +347,12 @@ Partial Public Class ctrConfrontaIntervento
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.CHIUSURE_USCURANTI
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_Chiusure_Uscuranti
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                 CtrConfronta_Chiusure1.Registra()
                 ' Same rule as shading: "all" or no checked window means integral, otherwise the
                 ' checked items' Names are stored.
-                pSostituzione.EstensioneIntervento = IIf(chkChiusureTutte.Checked OrElse ListViewSerramentiChiusure.CheckedItems.Count = 0, Sostituzione.E_AZIONE_INTERVENTO.integrale, Sostituzione.E_AZIONE_INTERVENTO.esposizione)
-                If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.integrale Then
+                pSostituzione.EstensioneIntervento = IIf(chkChiusureTutte.Checked OrElse ListViewSerramentiChiusure.CheckedItems.Count = 0, Sostituzione.E_AZIONE_INTERVENTO.Tutto, Sostituzione.E_AZIONE_INTERVENTO.esposizione)
+                If pSostituzione.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                     pSostituzione.Estensione = Nothing
                 Else
                     pSostituzione.Estensione = New List(Of String)
@@ -365,19 +365,19 @@ Partial Public Class ctrConfrontaIntervento
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.PELLICOLE_SOLARI
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_Pellicole_solari
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                 If ctrIntervento_PellicoleSolari1 IsNot Nothing Then ctrIntervento_PellicoleSolari1.Registra()
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.CONTABILIZZAZIONE
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_contabilizzazione
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
             Case E_PASSO.SOSTITUZIONE_UTA
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                 ' The air-handling unit is saved first, because its GUID becomes the new unit
                 ' whose name is looked up just below.
                 CtrIMPIANTO_UTA1.Registra(False)
@@ -390,27 +390,27 @@ Partial Public Class ctrConfrontaIntervento
             Case E_PASSO.BACS
                 CtrBACS1.Registra()
 
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.COLONNINE
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_colonnineRicarica
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                 ctrIntervento_Colonnine1.Registra()
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.BARRIERE
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Aggiunta_Barriere_architettoniche
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                 ctrIntervento_Barriere1.Registra()
                 CtrConfronta_Costi1.Registra()
                 pSostituzione.CostoIntervento = CtrConfronta_Costi1.CostoIntervento.Clone()
                 pSostituzione.computoDettagliato = CtrConfronta_Costi1.Dettagliato
 
             Case E_PASSO.VARIANTE
-                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.NuovaVariante
+                pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
                 pSostituzione.FileProgetto = lblProgetto.Tag
 
 

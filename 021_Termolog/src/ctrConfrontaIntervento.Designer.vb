@@ -1194,7 +1194,7 @@ Partial Class ctrConfrontaIntervento
         Me.CtrVentilazione1.DiZonaVent = False
         Me.CtrVentilazione1.Modificato = True
         Me.CtrVentilazione1.Name = "CtrVentilazione1"
-        Me.CtrVentilazione1.QualeServizio_Attivo = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.NaturaleForzata
+        Me.CtrVentilazione1.QualeServizio_Attivo = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
         Me.CtrVentilazione1.Semplificato = False
         Me.CtrVentilazione1.VisibileAiuto = True
         '
@@ -1328,7 +1328,7 @@ Partial Class ctrConfrontaIntervento
         Me.txtDescrizioneSostituzione.Name = "txtDescrizioneSostituzione"
         Me.txtDescrizioneSostituzione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
         Me.txtDescrizioneSostituzione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtDescrizioneSostituzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.AlfaNumericoConSimboli
+        Me.txtDescrizioneSostituzione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.AlfaNumerico
         Me.ToolTip1.SetToolTip(Me.txtDescrizioneSostituzione, resources.GetString("txtDescrizioneSostituzione.ToolTip"))
         Me.txtDescrizioneSostituzione.ValoreMaxValidazione = 0R
         Me.txtDescrizioneSostituzione.ValoreMinValidazione = 0R
@@ -1670,11 +1670,11 @@ Partial Class ctrConfrontaIntervento
         Me.CtrConfronta_Costi1.Modificato = False
         Me.CtrConfronta_Costi1.Name = "CtrConfronta_Costi1"
         Me.CtrConfronta_Costi1.Serramento = False
-        Me.CtrConfronta_Costi1.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acs
+        Me.CtrConfronta_Costi1.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
         Me.CtrConfronta_Costi1.Sostituzione = Nothing
-        Me.CtrConfronta_Costi1.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Componente
-        Me.CtrConfronta_Costi1.TipoREN = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.Manuale
-        Me.CtrConfronta_Costi1.TipoStruttura = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+        Me.CtrConfronta_Costi1.Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
+        Me.CtrConfronta_Costi1.TipoREN = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO
+        Me.CtrConfronta_Costi1.TipoStruttura = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
         '
         'ctrConfrontaIntervento
         '

@@ -221,11 +221,11 @@ Partial Public Class ctrConfronta_Scenario
             If CtrConfrontaIntervento1.Modificato Or pModificato Then
                 If MsgBox(My.Resources.Abbandonare_l_inserimento_dati, MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
             End If
-            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratori_2013 Then
+            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                 'rimuove solo gli accessori aggiunti
                 Sostituzione.RemoveAccessori_SostituzioneGeneratori_2013(ClGlobal.folderTemp, Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1), ClGlobal.edificio)
             End If
-            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA Then
+            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA Then
                 'rimuove solo gli accessori aggiunti
                 Sostituzione.RemoveAccessori_SostituzioneUTA(Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1), ClGlobal.edificio)
             End If
@@ -292,22 +292,22 @@ Partial Public Class ctrConfronta_Scenario
         If MsgBox(My.Resources.Elimino_l_intervento_seleziona, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "TERMOLOG") = MsgBoxResult.Yes Then
             'pliaffo gli accessori vari
             Select Case Scenario.Sostituzioni(i).Tipo
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratori_2013
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                     'rimuove solo gli accessori aggiunti
                     Sostituzione.RemoveAccessori_SostituzioneGeneratori_2013(ClGlobal.folderTemp, Scenario.Sostituzioni(i), ClGlobal.edificio)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneSolare
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     Sostituzione.RemoveAccessori_InstallazioneSolareTermicoFotovoltaico_2013(ClGlobal.folderTemp, Scenario.Sostituzioni(i), ClGlobal.edificio)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneValvoleTermostatiche
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                     Sostituzione.RemoveAccessori_InstallazioneValvole(Scenario.Sostituzioni(i).fileValvoleRegolazione)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneVentilazioneMeccanica
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                     Sostituzione.RemoveAccessori_VentilazioneMeccanica(ClGlobal.folderTemp, Scenario.Sostituzioni(i).GUID)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneSchedulingBACS
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                     Sostituzione.RemoveAccessori_Scheduling(ClGlobal.folderTemp, Scenario.GUID, Scenario.Sostituzioni(i).GUID)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                     Sostituzione.RemoveAccessori_SostituzioneUTA(Scenario.Sostituzioni(i), ClGlobal.edificio)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.MigliorViteBulbo
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                     'nulla
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.coibentazionetubi
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
                     'nulla
             End Select
 
@@ -345,7 +345,7 @@ Partial Public Class ctrConfronta_Scenario
         'Ricerca A PIR dall'item selezionato sulla listview
         Dim i As Integer = Math.Abs(ListView1.SelectedItems(0).Tag)
         ' Generator replacements cannot be duplicated; only a message is shown.
-        If Scenario.Sostituzioni(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratori_2013 Then
+        If Scenario.Sostituzioni(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
             MsgBox(My.Resources.Non_è_possibile_duplicare_una_, MsgBoxStyle.Information, My.Resources.Attenzione)
         Else
             ' The copy is appended at the end and its description gets the "Copia di " prefix.
@@ -431,11 +431,11 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim s As New Sostituzione
-        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.componenteEdilizio
+        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         s.CambiaArea = True
         ' A new component keeps the structure type of the component intervention currently shown
         ' in the panel.
-        If CtrConfrontaIntervento1.Sostituzione IsNot Nothing Then If CtrConfrontaIntervento1.Sostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.componenteEdilizio Then s.TipoStruttura = CtrConfrontaIntervento1.Sostituzione.TipoStruttura
+        If CtrConfrontaIntervento1.Sostituzione IsNot Nothing Then If CtrConfrontaIntervento1.Sostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then s.TipoStruttura = CtrConfrontaIntervento1.Sostituzione.TipoStruttura
 
         Scenario.Sostituzioni.Add(s)
         Mostra()
@@ -452,7 +452,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim s As New Sostituzione
-        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PellicoleTrasparenti
+        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
         s.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Serramento
 
         Scenario.Sostituzioni.Add(s)
@@ -468,7 +468,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim s As New Sostituzione
-        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SchermatureMobili
+        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
         s.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Serramento
 
         Scenario.Sostituzioni.Add(s)
@@ -484,7 +484,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim s As New Sostituzione
-        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.ChiusureOscuranti
+        s.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
         s.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Serramento
 
         Scenario.Sostituzioni.Add(s)

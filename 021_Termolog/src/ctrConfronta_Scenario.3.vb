@@ -41,7 +41,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneGeneratore
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
         Sost.GUIDCentraleDaSostuire = GUID_CT_Da_Sostituire
         Scenario.Sostituzioni.Add(Sost)
 
@@ -66,13 +66,13 @@ Partial Public Class ctrConfronta_Scenario
 
         ' Zone control is limited to one measure per scenario, and a duplicate is refused before
         ' anything is added.
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_RegolazioneEmissione) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_RegolazioneEmissione
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
         ' A new GUID gives each measure its own valve file name in the temp folder.
         Sost.fileValvoleRegolazione = clValvoleRegolazione.CreaNomeFileXML(ClGlobal.folderTemp, Guid.NewGuid.ToString)
         Scenario.Sostituzioni.Add(Sost)
@@ -89,13 +89,13 @@ Partial Public Class ctrConfronta_Scenario
     Private Sub ContabilizzazioneToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ContabilizzazioneToolStripMenuItem.Click
         On Error Resume Next
 
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_Contabilizzazione) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_Contabilizzazione
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
         Scenario.Sostituzioni.Add(Sost)
 
         Mostra()
@@ -144,7 +144,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneUTA
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
         Sost.GUIDCentraleDaSostuire = guidUTA
         Scenario.Sostituzioni.Add(Sost)
 
@@ -194,7 +194,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_PompeCircolazione
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
 
         Sost.DescPrima = nomeSI
 
@@ -224,7 +224,7 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_Solare
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
         Scenario.Sostituzioni.Add(Sost)
 
         Mostra()
@@ -238,7 +238,7 @@ Partial Public Class ctrConfronta_Scenario
     Private Sub InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem.Click
         On Error Resume Next
 
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_VentilazioneMecc) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
@@ -294,7 +294,7 @@ Partial Public Class ctrConfronta_Scenario
         End If
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_VentilazioneMecc
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
         Sost.GUIDZONA = GUID_Zona
         Scenario.Sostituzioni.Add(Sost)
 
@@ -309,13 +309,13 @@ Partial Public Class ctrConfronta_Scenario
     Private Sub BACSToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BACSToolStripMenuItem.Click
         On Error Resume Next
 
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_BACS) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_BACS
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
         Scenario.Sostituzioni.Add(Sost)
 
         Mostra()
@@ -343,13 +343,13 @@ Partial Public Class ctrConfronta_Scenario
         End If
 
 
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_SerraSolare) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_SerraSolare
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
         Scenario.Sostituzioni.Add(Sost)
 
         Mostra()
@@ -440,18 +440,18 @@ Partial Public Class ctrConfronta_Scenario
         ' Lighting is refused when the service is off, then for the three Residenziale_1
         ' classifications, then when a lighting measure already exists. Or evaluates every
         ' comparison.
-        If prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_1_E1 Or prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_1_E2 Or prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.Residenziale_1_E3 Then
+        If prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1 Or prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_2 Or prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_3 Then
             MsgBox(Global.Termolog.My.Resources.Resources.La_destinazione_d_uso_prevalente_dell_edificio_e_residenziale, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
 
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_Illuminazione) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim Sost As New Sostituzione
-        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_Illuminazione
+        Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
         Scenario.Sostituzioni.Add(Sost)
 
         Mostra()
@@ -484,7 +484,7 @@ Partial Public Class ctrConfronta_Scenario
 
         ' One existing schedule measure blocks the whole operation, because a single click adds
         ' one measure per eligible zone.
-        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.EE_Schedule) Then
+        If Scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING) Then
             MsgBox(Global.Termolog.My.Resources.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, Global.Termolog.My.Resources.Resources.Attenzione)
             Exit Sub
         End If
@@ -502,7 +502,7 @@ Partial Public Class ctrConfronta_Scenario
         ' Zones that already have a schedule measure are collected so the loops below never add a
         ' second one for the same zone.
         For Each sost As Sostituzione In Scenario.Sostituzioni
-            If sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.EE_Schedule Then Continue For
+            If sost.Tipo <> Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING Then Continue For
             zoneSchedulingEsistenti.Add(sost.GUIDZONA)
         Next
 
@@ -516,7 +516,7 @@ Partial Public Class ctrConfronta_Scenario
                     If zoneSchedulingEsistenti.Contains(.GUIDZona) Then Continue For
 
                     Dim Sost As New Sostituzione
-                    Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_Schedule
+                    Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                     Sost.DescDopo = "Schedule: " & .Nome
                     Sost.GUIDZONA = .GUIDZona
                     Scenario.Sostituzioni.Add(Sost)
@@ -546,7 +546,7 @@ Partial Public Class ctrConfronta_Scenario
 
 
                     Dim Sost As New Sostituzione
-                    Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.EE_Schedule
+                    Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                     Sost.DescDopo = "Schedule: " & .Nome
                     Sost.GUIDZONA = .GUIDZona
                     Scenario.Sostituzioni.Add(Sost)
@@ -598,64 +598,64 @@ Partial Public Class ctrConfronta_Scenario
         ' reloaded per type.
         setCombo(scenarioScelto)
         Select Case scenarioScelto
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._1___STRUTTURA
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
                 ' PerformClick raises the same Click handler as a user click, including its
                 ' eligibility and duplicate checks.
                 SostituzioneDiStrutturaToolStripMenuItem.PerformClick()
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._2___ENVELOPE
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
                 Select Case sostituzioneScelta
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneFinestre
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                         SostituzioneDiFinestraToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_PellicoleSolari
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                         PellicoleSolariToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SchermatureMobile
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                         SchermatureMobiliToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_OscurantiChiusure
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                         ChiusureOscurantiToolStripMenuItem.PerformClick()
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._3___IDRONICO_H
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                 Select Case sostituzioneScelta
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         SostituzioneDiGeneratoreHToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_RegolazioneEmissione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                         RegolatoreDiZonaToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_PompeCircolazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         ' For items with sub-items (pumps, air-handling units, schedules), the
                         ' click reaches only the empty-menu message, and the user still picks the
                         ' specific item.
                         SostituzionePompeCircolazioneHToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneUTA
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         SostituzioneUTAHToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_Contabilizzazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                         ContabilizzazioneToolStripMenuItem.PerformClick()
                     ' These two choices only set the type; no item is clicked.
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_PellicoleSolari
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SchermatureMobile
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
 
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._4___IDRONICO_C
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                 Select Case sostituzioneScelta
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         SostituzioneDiGeneratoreCToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_PompeCircolazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         SostituzionePompeCircolazioneCToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_SostituzioneUTA
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         SostituzioneUTACToolStripMenuItem.PerformClick()
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._5___EI
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
                 Select Case sostituzioneScelta
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_VentilazioneMecc
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                         InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_Illuminazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                         RelampingDelSistemaDiIlluminazioneToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_BACS
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                         BACSToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.EE_Sola_ricarica
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                         ColonninaDiRicaricaToolStripMenuItem.PerformClick()
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._6___FER
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
                 PannelloSolareToolStripMenuItem.PerformClick()
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN._9___DAS_INTELLIGENTI
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.DINAMICO
                 ProfiloDusoOrarioToolStripMenuItem.PerformClick()
         End Select
     End Sub

@@ -20,28 +20,28 @@ Partial Public Class ctrConfronta_Scenario
         On Error Resume Next
         Select Case tipoScenario
 
-            Case Scenario.E_TIPO_REN.REN3_RoaiLom
+            Case Scenario.E_TIPO_REN.REN3
                 Select Case tipoSostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Selezionato_Sostituzione_Generazione_2014(CStr(dato))
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PompeCircolazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         ' True here and False in the REN4 branch is the only difference between
                         ' the two scenarios.
                         Selezionato_Sostituzione_Pompe(dato, testo, True)
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UnitaTrattamentoAria
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         Selezionato_Sostituzione_UTA(CStr(dato), testo)
                 End Select
-            Case Scenario.E_TIPO_REN.REN4_RoaiLom
+            Case Scenario.E_TIPO_REN.REN4
                 Select Case tipoSostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Selezionato_Sostituzione_Generazione_2014(CStr(dato))
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PompeCircolazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         Selezionato_Sostituzione_Pompe(dato, testo, False)
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UnitaTrattamentoAria
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         Selezionato_Sostituzione_UTA(CStr(dato), testo)
                 End Select
 
-            Case Scenario.E_TIPO_REN.REN9
+            Case Scenario.E_TIPO_REN.DINAMICO
 
                 Selezionato_Zona_Schedule(CStr(dato))
 
@@ -53,7 +53,7 @@ Partial Public Class ctrConfronta_Scenario
 
     Private Sub ColonninaDiRicaricaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ColonninaDiRicaricaToolStripMenuItem.Click
         Dim sost As New Sostituzione
-        sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.ColonninaRicarica
+        sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
         Me.Scenario.Sostituzioni.Add(sost)
         Me.Mostra()
         ' Selecting the last row relies on Mostra listing the newly added entry last.
@@ -147,7 +147,7 @@ Partial Public Class ctrConfronta_Scenario
         ' The scenario starts as REN1 and included in the certificate; setCombo(1) below keeps the
         ' combo in step with this default.
         Me.Scenario = New Scenario(Me.pGUID_UI_o_EDIFICIO_o_EI, ClGlobal.folderTemp)
-        Me.Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.REN1_RoaiLom
+        Me.Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.REN1
 
         Me.Scenario.ScenarioScelto192_IncludiAPE90 = True
 
@@ -250,10 +250,10 @@ Partial Public Class ctrConfronta_Scenario
 
             ' An air-handling unit whose service is neither of these cases is added to no menu.
             Select Case si.Servizio
-                Case cl_UTA.E_SERVIZIO_UTA.CLIMATIZZAZIONE_CALDO_FREDDO, cl_UTA.E_SERVIZIO_UTA.CLIMATIZZAZIONE_INVERNO
+                Case cl_UTA.E_SERVIZIO_UTA.HC, cl_UTA.E_SERVIZIO_UTA.H
                     Me.SostituzioneUTAHToolStripMenuItem.DropDownItems.Add(miaUTA)
                     ctrSelezione.AddUtaH(miaUTA.Text, miaUTA.Tag)
-                Case cl_UTA.E_SERVIZIO_UTA.RAFFRESCAMENTO
+                Case cl_UTA.E_SERVIZIO_UTA.C
                     Me.SostituzioneUTACToolStripMenuItem.DropDownItems.Add(miaUTA)
                     ctrSelezione.AddUtaC(miaUTA.Text, miaUTA.Tag)
             End Select
@@ -319,22 +319,22 @@ Partial Public Class ctrConfronta_Scenario
         chkScenarioScelto192_IncludiAPE90.Visible = Not ClGlobal.prog.SuperBonus
         ' Uses the selection panel's indexed access by scenario and substitution type. Automation
         ' is offered only when Strumenti.Programma.isLogical is set.
-        ctrSelezione(Scenario.E_TIPO_REN.REN1_RoaiLom, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Automazione).Visible = Strumenti.Programma.isLogical
+        ctrSelezione(Scenario.E_TIPO_REN.REN1, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE).Visible = Strumenti.Programma.isLogical
         Me.ProfiloDusoOrarioToolStripMenuItem.Visible = ClGlobal.prog.isDinamico
-        Me.ctrSelezione.Pannello(Scenario.E_TIPO_REN.REN9).Visible = ClGlobal.prog.isDinamico
+        Me.ctrSelezione.Pannello(Scenario.E_TIPO_REN.DINAMICO).Visible = ClGlobal.prog.isDinamico
         ' Controlled mechanical ventilation is hidden for dynamic projects and for Lombardia. The
         ' matching REN5 panel entry below uses the same condition, so menu and panel stay
         ' consistent.
         Me.InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem.Visible = Not ClGlobal.prog.isDinamico AndAlso Not ClGlobal.prog.IsLombardia
 
-        ctrSelezione(Scenario.E_TIPO_REN.REN5_RoaiLom, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VentilazioneMeccanica).Visible = (Not ClGlobal.prog.isDinamico AndAlso Not ClGlobal.prog.IsLombardia)
+        ctrSelezione(Scenario.E_TIPO_REN.REN5, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA).Visible = (Not ClGlobal.prog.isDinamico AndAlso Not ClGlobal.prog.IsLombardia)
         Me.BACSToolStripMenuItem.Visible = Not ClGlobal.prog.IsLombardia
-        ctrSelezione(Scenario.E_TIPO_REN.REN5_RoaiLom, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Relamping).Visible = Not ClGlobal.prog.IsLombardia
+        ctrSelezione(Scenario.E_TIPO_REN.REN5, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Relamping).Visible = Not ClGlobal.prog.IsLombardia
         Me.ColonninaDiRicaricaToolStripMenuItem.Visible = ClGlobal.prog.SuperBonus
-        ctrSelezione(Scenario.E_TIPO_REN.REN5_RoaiLom, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonninaRicarica).Visible = ClGlobal.prog.SuperBonus
-        Me.ctrSelezione.Pannello(Scenario.E_TIPO_REN.REN10).Visible = ClGlobal.prog.SuperBonusCertificatore
+        ctrSelezione(Scenario.E_TIPO_REN.REN5, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA).Visible = ClGlobal.prog.SuperBonus
+        Me.ctrSelezione.Pannello(Scenario.E_TIPO_REN.PROGETTO).Visible = ClGlobal.prog.SuperBonusCertificatore
         ' The PV entry of REN10 is hidden when heating is centralised.
-        ctrSelezione(Scenario.E_TIPO_REN.REN10, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ImpiantiPV).Visible = Not ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
+        ctrSelezione(Scenario.E_TIPO_REN.PROGETTO, Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE).Visible = Not ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
 
         SostituzionePompeCircolazioneCToolStripMenuItem.Visible = True
         SostituzionePompeCircolazioneHToolStripMenuItem.Visible = True

@@ -53,10 +53,10 @@ Partial Public Class ctrConfronta_Scenario
 
         ' A type with no Case leaves every item disabled and the drop-down empty.
         Select Case getCombo()
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.StrutturaOpache
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
                 btnNuovo.ShowDropDownArrow = False
                 SostituzioneDiStrutturaToolStripMenuItem.Enabled = True
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.strutturaTrasparente
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
                 btnNuovo.DropDownItems.Add(SostituzioneDiFinestraToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(PellicoleSolariToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(SchermatureMobiliToolStripMenuItem)
@@ -65,7 +65,7 @@ Partial Public Class ctrConfronta_Scenario
                 PellicoleSolariToolStripMenuItem.Enabled = True
                 SchermatureMobiliToolStripMenuItem.Enabled = True
                 ChiusureOscurantiToolStripMenuItem.Enabled = True
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.RISCALDAMENTO
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                 btnNuovo.DropDownItems.Add(SostituzioneDiGeneratoreHToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RegolatoreDiZonaToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(SostituzionePompeCircolazioneHToolStripMenuItem)
@@ -77,14 +77,14 @@ Partial Public Class ctrConfronta_Scenario
                 SostituzionePompeCircolazioneHToolStripMenuItem.Enabled = True
                 SostituzioneUTAHToolStripMenuItem.Enabled = True
                 ContabilizzazioneToolStripMenuItem.Enabled = True
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.RAFFRESCAMENTO
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                 btnNuovo.DropDownItems.Add(SostituzioneDiGeneratoreCToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(SostituzionePompeCircolazioneCToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(SostituzioneUTACToolStripMenuItem)
                 SostituzioneDiGeneratoreCToolStripMenuItem.Enabled = True
                 SostituzionePompeCircolazioneCToolStripMenuItem.Enabled = True
                 SostituzioneUTACToolStripMenuItem.Enabled = True
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.VENTILAZIONE
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
                 btnNuovo.DropDownItems.Add(InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RelampingDelSistemaDiIlluminazioneToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(BACSToolStripMenuItem)
@@ -95,10 +95,10 @@ Partial Public Class ctrConfronta_Scenario
                 ColonninaDiRicaricaToolStripMenuItem.Enabled = True
 
                 btnNuovo.ShowDropDownArrow = True
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.SolareTermico
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
                 btnNuovo.ShowDropDownArrow = False
                 PannelloSolareToolStripMenuItem.Enabled = True
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.USO_MIXED
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.DINAMICO
                 btnNuovo.DropDownItems.Add(ProfiloDusoOrarioToolStripMenuItem)
                 ProfiloDusoOrarioToolStripMenuItem.Enabled = True
                 btnNuovo.ShowDropDownArrow = True
@@ -272,22 +272,22 @@ Partial Public Class ctrConfronta_Scenario
             ' The group key and the image index follow the intervention type. A type not listed
             ' keeps no group and the default image.
             Select Case Rs.Tipo
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Struttura : LVi.Group = ListView1.Groups("I") : LVi.ImageIndex = 0
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Porte : LVi.Group = ListView1.Groups("S") : LVi.ImageIndex = 1
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PannelloSolare : LVi.Group = ListView1.Groups("R") : LVi.ImageIndex = 2
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Finestre : LVi.Group = ListView1.Groups("E") : LVi.ImageIndex = 6
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicole : LVi.Group = ListView1.Groups("P") : LVi.ImageIndex = 3
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermature : LVi.Group = ListView1.Groups("V") : LVi.ImageIndex = 5
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Oscuranti : LVi.Group = ListView1.Groups("L") : LVi.ImageIndex = 7
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Caldaia : LVi.Group = ListView1.Groups("D") : LVi.ImageIndex = 13
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Chiller : LVi.Group = ListView1.Groups("C") : LVi.ImageIndex = 11
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PS : LVi.Group = ListView1.Groups("PS") : LVi.ImageIndex = 10
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SM : LVi.Group = ListView1.Groups("SM") : LVi.ImageIndex = 9
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CO : LVi.Group = ListView1.Groups("CO") : LVi.ImageIndex = 16
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Dumper : LVi.Group = ListView1.Groups("SC") : LVi.ImageIndex = 8
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA : LVi.Group = ListView1.Groups("U") : LVi.ImageIndex = 12
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PDC : LVi.Group = ListView1.Groups("B") : LVi.ImageIndex = 14
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.FV : LVi.Group = ListView1.Groups("F") : LVi.ImageIndex = 15
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA : LVi.Group = ListView1.Groups("I") : LVi.ImageIndex = 0
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE : LVi.Group = ListView1.Groups("S") : LVi.ImageIndex = 1
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE : LVi.Group = ListView1.Groups("R") : LVi.ImageIndex = 2
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI : LVi.Group = ListView1.Groups("E") : LVi.ImageIndex = 6
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE : LVi.Group = ListView1.Groups("P") : LVi.ImageIndex = 3
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE : LVi.Group = ListView1.Groups("V") : LVi.ImageIndex = 5
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING : LVi.Group = ListView1.Groups("L") : LVi.ImageIndex = 7
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING : LVi.Group = ListView1.Groups("D") : LVi.ImageIndex = 13
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE : LVi.Group = ListView1.Groups("C") : LVi.ImageIndex = 11
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE : LVi.Group = ListView1.Groups("PS") : LVi.ImageIndex = 10
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE : LVi.Group = ListView1.Groups("SM") : LVi.ImageIndex = 9
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE : LVi.Group = ListView1.Groups("CO") : LVi.ImageIndex = 16
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE : LVi.Group = ListView1.Groups("SC") : LVi.ImageIndex = 8
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA : LVi.Group = ListView1.Groups("U") : LVi.ImageIndex = 12
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS : LVi.Group = ListView1.Groups("B") : LVi.ImageIndex = 14
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA : LVi.Group = ListView1.Groups("F") : LVi.ImageIndex = 15
             End Select
 
             LVi.StateImageIndex = LVi.ImageIndex
@@ -353,15 +353,15 @@ Partial Public Class ctrConfronta_Scenario
         ' ceiling towards air, door, shutter box); 3 floor towards ground; 4 thermal bridge. For
         ' example, a new wall (2) against an existing roof (2) returns False with "una copertura
         ' [...]".
-        If nuovaSost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Struttura And nuovaSost.IdDopo = 0 Then
+        If nuovaSost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA And nuovaSost.IdDopo = 0 Then
             Select Case nuovaSost.TipoStruttura
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.struttura_trasparente
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                     codNuovo = 1
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete_verso_aria, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_verso_aria, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto_verso_aria, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                     codNuovo = 2
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_verso_Terreno
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                     codNuovo = 3
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                     codNuovo = 4
             End Select
 
@@ -371,33 +371,33 @@ Partial Public Class ctrConfronta_Scenario
                 ' nNUOVA is the position of nuovaSost itself in Sostituzioni, so it is not
                 ' compared with itself.
                 If n <> nNUOVA Then
-                    If Rs.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Struttura And Rs.IdDopo = 0 Then
+                    If Rs.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA And Rs.IdDopo = 0 Then
                         Select Case Rs.TipoStruttura
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.struttura_trasparente
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                 codVecchio = 1
                                 stringaMSG = "un elemento trasparente [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete_verso_aria
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                                 codVecchio = 2
                                 stringaMSG = "una parete [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                                 codVecchio = 2
                                 stringaMSG = "una copertura [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_verso_aria
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                                 codVecchio = 2
                                 stringaMSG = "un pavimento [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto_verso_aria
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                                 codVecchio = 2
                                 stringaMSG = "un soffitto [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                                 codVecchio = 2
                                 stringaMSG = "una porta [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                                 codVecchio = 2
                                 stringaMSG = "un cassonetto [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_verso_Terreno
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                                 codVecchio = 3
                                 stringaMSG = "una struttura verso il terreno [" & Rs.DescPrima & "]."
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_termico
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                                 codVecchio = 4
                                 stringaMSG = "un ponte termico [" & Rs.DescPrima & "]."
                         End Select

@@ -392,7 +392,7 @@ Partial Class ctrConfronta_Scenario
         Me.CtrConfrontaIntervento1.Size = New System.Drawing.Size(790, 448)
         Me.CtrConfrontaIntervento1.Sostituzione = Nothing
         Me.CtrConfrontaIntervento1.TabIndex = 0
-        Me.CtrConfrontaIntervento1.TipoREN = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.chiusura
+        Me.CtrConfrontaIntervento1.TipoREN = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
         '
         'btnChiudiPannello
         '

@@ -110,13 +110,13 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                 If ndx >= 0 Then datiTortaCorretti1("Pareti")(ndx) += disp.OutINV.H_Risc(0)
                                 dati("Coefficiente H")(0) += disp.OutINV.H_Risc(0)
 
-                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Struttura_Perimetrale_OrizzontaleVerticale
+                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                                 If perdita > 0 Then
                                     ' This turns Nothing into 0 on the first contribution. Adding
                                     ' to a Nothing nullable would leave it Nothing. The limit is
                                     ' the sum of area × limit U, e.g. 12 m² × 0.30 adds 3.6.
                                     If Not dati("Limite")(0) IsNot Nothing Then dati("Limite")(0) = 0.0
-                                    dati("Limite")(0) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(0) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 ' Bridges tied to this structure are searched only among the same
@@ -132,10 +132,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                 End If
                             Case "Pavimento"
                                 dati("Coefficiente H")(1) += disp.OutINV.H_Risc(0)
-                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Struttura_SottosuoloAperta
+                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If perdita > 0 Then
                                     If Not dati("Limite")(1) IsNot Nothing Then dati("Limite")(1) = 0.0
-                                    dati("Limite")(1) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(1) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 If Not String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then
@@ -148,10 +148,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                 End If
                             Case "Soffitto"
                                 dati("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
-                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Struttura_SettoreRiscaldatoAperto_Confinante
+                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
                                 If perdita > 0 Then
                                     If Not dati("Limite")(2) IsNot Nothing Then dati("Limite")(2) = 0.0
-                                    dati("Limite")(2) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(2) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 If Not String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then
@@ -165,10 +165,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             Case "Copertura"
                                 ' Roofs share slot 2 with ceilings, for both H and the limit.
                                 dati("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
-                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Coperture
+                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                                 If perdita > 0 Then
                                     If Not dati("Limite")(2) IsNot Nothing Then dati("Limite")(2) = 0.0
-                                    dati("Limite")(2) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(2) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 If Not String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then
@@ -182,10 +182,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             Case "Porta"
                                 If ndx >= 0 Then datiTortaCorretti1("Porte e cassonetti")(ndx) += disp.OutINV.H_Risc(0)
                                 dati("Coefficiente H")(3) += disp.OutINV.H_Risc(0)
-                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porte_Finestre_Cassonetti
+                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
                                 If perdita > 0 Then
                                     If Not dati("Limite")(3) IsNot Nothing Then dati("Limite")(3) = 0.0
-                                    dati("Limite")(3) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(3) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 If Not String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then
@@ -204,7 +204,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
                                 If perdita > 0 Then
                                     If Not dati("Limite")(4) IsNot Nothing Then dati("Limite")(4) = 0.0
-                                    dati("Limite")(4) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Finestra(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(4) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Finestra(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 If Not String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then
@@ -223,10 +223,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             Case "Stru. vs terreno"
                                 dati("Coefficiente H")(6) += disp.OutINV.H_Risc(0)
                                 ' Ground-facing structures use the same limit category as floors.
-                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Struttura_SottosuoloAperta
+                                limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If perdita > 0 Then
                                     If Not dati("Limite")(6) IsNot Nothing Then dati("Limite")(6) = 0.0
-                                    dati("Limite")(6) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                    dati("Limite")(6) += disp.AreaNetta * limiteStruttura.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                                 End If
 
                                 If Not String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then

@@ -40,7 +40,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                     Select Case TipoDispersione
                         Case "Parete"
                             datiOverview("Coefficiente H")(0) += .OutINV.H_Risc(0)
-                            ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pareti
+                            ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                             ' Only elements with btrx_Risc_2013 above zero add to the limit, but
                             ' their H is counted either way. The limit adds net area times the U
                             ' limit, so an area of 12 with a limit of 0.30 adds 3.6.
@@ -48,7 +48,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                 ' In VB, adding to a Double? that holds Nothing gives Nothing, so
                                 ' the slot must be set to 0 before the first addition.
                                 If Not datiOverview("Limite")(0).HasValue Then datiOverview("Limite")(0) = 0
-                                datiOverview("Limite")(0) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(0) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
@@ -60,10 +60,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             End If
                         Case "Pavimento"
                             datiOverview("Coefficiente H")(1) += .OutINV.H_Risc(0)
-                            ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimenti
+                            ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                             If (densita > 0) Then
                                 If Not datiOverview("Limite")(1).HasValue Then datiOverview("Limite")(1) = 0
-                                datiOverview("Limite")(1) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(1) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
 
@@ -77,7 +77,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
                             If (densita > 0) Then
                                 If Not datiOverview("Limite")(2).HasValue Then datiOverview("Limite")(2) = 0
-                                datiOverview("Limite")(2) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(2) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
 
@@ -93,7 +93,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                             If (densita > 0) Then
                                 If Not datiOverview("Limite")(2).HasValue Then datiOverview("Limite")(2) = 0
-                                datiOverview("Limite")(2) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(2) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
 
@@ -107,7 +107,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Porta
                             If (densita > 0) Then
                                 If Not datiOverview("Limite")(3).HasValue Then datiOverview("Limite")(3) = 0
-                                datiOverview("Limite")(3) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(3) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
 
@@ -122,7 +122,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             ' window-specific function.
                             If (densita > 0) Then
                                 If Not datiOverview("Limite")(4).HasValue Then datiOverview("Limite")(4) = 0
-                                datiOverview("Limite")(4) += .AreaNetta * ULimite_Comune.CalcolaULimite_Finestra(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(4) += .AreaNetta * ULimite_Comune.CalcolaULimite_Finestra(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
@@ -141,10 +141,10 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             datiOverview("Coefficiente H")(6) += .OutINV.H_Risc(0)
                             ' Elements towards the ground take their limit from the floor
                             ' category.
-                            ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimenti
+                            ULimite_Comune.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                             If (densita > 0) Then
                                 If Not datiOverview("Limite")(6).HasValue Then datiOverview("Limite")(6) = 0
-                                datiOverview("Limite")(6) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+                                datiOverview("Limite")(6) += .AreaNetta * ULimite_Comune.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                             End If
 
 

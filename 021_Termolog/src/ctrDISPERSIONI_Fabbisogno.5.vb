@@ -41,11 +41,11 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
         ' If the setting matches none of these cases, Nh stays 0 and the title shows 0 hours.
         Select Case ClGlobal.prog.CarichiEstivi_hFunz
-            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.ore_12_07_19
+            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._12
                 Nh = 12
-            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.ore_16_07_23
+            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._16
                 Nh = 16
-            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO.ore_24_00_00
+            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._24
                 Nh = 24
         End Select
 
@@ -103,13 +103,13 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                         ' are lowercased, so the match ignores case.
                         Select Case Disp.tipoStrutt
                             Case clProprietaProgetto.E_TIPO_STRUTTURA.vetrata
-                                If Disp.Verso.ToLower() = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.direttoAlSuolo).ToLower() Then
+                                If Disp.Verso.ToLower() = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.TERRENO).ToLower() Then
                                     StampaIlRecord = True
                                 End If
 
-                            Case clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_STRUTTURA.ventilata
+                            Case clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                                 Select Case Disp.Verso.ToLower
-                                    Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.direttoAlSuolo).ToLower
+                                    Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.TERRENO).ToLower
                                         StampaIlRecord = True
                                     Case Else
                                         If Disp.Verso_SerraSolare OrElse Disp.Verso_ZNR Then
@@ -174,7 +174,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                         ' carry no solar gain row in this table.
                         Select Case Disp.tipoStrutt
                             Case clProprietaProgetto.E_TIPO_STRUTTURA.vetrata
-                                If Disp.Verso.ToLower() = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.direttoAlSuolo).ToLower() Then
+                                If Disp.Verso.ToLower() = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.TERRENO).ToLower() Then
                                     StampaIlRecord = True
                                 End If
                         End Select

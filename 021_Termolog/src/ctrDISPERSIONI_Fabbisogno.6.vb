@@ -174,7 +174,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
         ' Marks the cell numeric. Cells filled with "-" leave or set the type to String instead.
         GridRisultati(nRiga, 9).CellValueType = GetType(Double)
 
-        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_11300_2011_PonteTermico Then
+        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             GridRisultati(nRiga, 10).Text = "-"
         Else
             GridRisultati(nRiga, 10).Text = Format(disp.AreaNetta, "#,##0.0")
@@ -263,7 +263,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
         GridRisultati(nRiga, 6).Text = disp.Verso
         GridRisultati(nRiga, 7).Text = Format(disp.gamma, "#,##0")
 
-        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_11300_2011_PonteTermico Then
+        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             GridRisultati(nRiga, 9).Text = "-"
         Else
             GridRisultati(nRiga, 9).Text = Format(disp.AreaNetta, "#,##0.0")

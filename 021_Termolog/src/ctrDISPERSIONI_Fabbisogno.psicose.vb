@@ -203,7 +203,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
         ' Linear insulation structures have no net area, so a dash is written and the cell keeps
         ' its default value type.
-        If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.struttIsolanti_LINEARE Then
+        If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             Grid(nRiga, 10).Text = "-"
         Else
             Grid(nRiga, 10).Text = Format(disp.AreaNetta, "#,##0.00") : Grid(nRiga, 10).CellValueType = GetType(Double)
@@ -214,7 +214,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
             ' For vertical opaque structures in winter design, both U and Hix use the structure's
             ' Uw instead of disp.U.
-            If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.struttureOpache_VERTICALI And Cosa = E_COSA.Progetto_INVERNALE Then
+            If disp.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And Cosa = E_COSA.Progetto_INVERNALE Then
                 Grid(nRiga, 11).Text = Format(.Uw, "#,##0.000")
                 Grid(nRiga, 12).Text = Format(disp.Hix(.Uw), "#,##0.000")
 

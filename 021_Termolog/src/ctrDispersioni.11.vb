@@ -16,7 +16,7 @@ Partial Public Class ctrDispersioni
             If GridDispersioni(a, 16).CellValue = strutturaModificata.Tipo And GridDispersioni(a, fld_NElementi).CellValue = strutturaModificata.id Then
 
                 GridDispersioni(a, fld_idStruttura).CellValue = strutturaModificata.U
-                If strutturaModificata.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TELAIO Then
+                If strutturaModificata.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                     ' Frame names change only when column 2 holds "(": the text from the first "("
                     ' is kept, so "Old (x)" becomes Nome & " (x)".
                     Dim pk As Boolean = GridDispersioni(a, 2).Text.Contains("(")
@@ -35,7 +35,7 @@ Partial Public Class ctrDispersioni
                         GridDispersioni(a, 2).Text = strutturaModificata.Nome
                     End If
                 End If
-                If strutturaModificata.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PERIMETRALE Then
+                If strutturaModificata.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                     ' Altezza 250 and Base 400 are stored as 2.5 and 4.
                     GridDispersioni(a, fld_codice).CellValue = strutturaModificata.Altezza / 100.0
                     GridDispersioni(a, fld_FattoreEsposizione).Text = ""

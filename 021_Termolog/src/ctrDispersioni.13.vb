@@ -217,12 +217,12 @@ Partial Public Class ctrDispersioni
 
         End If
         If GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Or
-           GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COSTANTE Or
+           GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Or
            GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VUOTO Then Return False 'non posso mettere in detrazione a una riga che è un pontico o un edificio_adiacente
 
         ' Thermal bridges and constant rows have no area, so they can never be deducted.
         If strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Or
-            strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COSTANTE Then Return False
+            strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Return False
 
 
         Dim bPiola As Boolean = False
@@ -239,7 +239,7 @@ Partial Public Class ctrDispersioni
         ' bPiola marks a target row that is a perimeter opaque wall or a precalculated wall.
         ' Horizontal opaque elements, ceilings, windows and door-windows are then rejected as
         ' deductions.
-        If s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA And s.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.OPACA_PERIMETRALE Then
+        If s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA And s.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE Then
             bPiola = True
         ElseIf s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA And s.TipoPrecalcolata = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE Then
             bPiola = True
@@ -252,17 +252,17 @@ Partial Public Class ctrDispersioni
             Dim bTrasparente As Boolean = False
             If strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA Then
                 Select Case strutturaDaDetrarre.TipoOpaca
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.OPACA_ORIZZONTALE
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
                         bOpacaPerimetrale = True
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.FINESTRA,
-                            TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.PORTA_FINESTRA
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE,
+                            TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         bTrasparente = True
                 End Select
             ElseIf strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA Then
                 Select Case strutturaDaDetrarre.TipoPrecalcolata
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                         bOpacaPerimetrale = True
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.FINESTRA, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA_FINESTRA
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
                         bTrasparente = True
                 End Select
             End If
@@ -431,7 +431,7 @@ Partial Public Class ctrDispersioni
                                 ff = ff + dove(j, 7).CellValue
                             End If
                         Else
-                            If dove(j, 16).CellValue <> TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COSTANTE Then
+                            If dove(j, 16).CellValue <> TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                                 m = j
                                 Exit For
                             End If

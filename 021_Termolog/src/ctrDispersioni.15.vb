@@ -131,7 +131,7 @@ Partial Public Class ctrDispersioni
 
             End If
         Else
-            If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Trasparente Or frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_SERRASOLARE Then
+            If frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Trasparente Or frm.strutturaAttuale.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
 
                 If numeroRigaModificata > 0 Then
                     ' Windows and solar greenhouses carry bridge codes in their note. Reading it
@@ -218,7 +218,7 @@ Partial Public Class ctrDispersioni
                     ' parent.
                     For riga As Short = GridDispersioni.CurrentCell.RowIndex - 1 To 1 Step -1
                         If Not GridDispersioni(riga, 15).CellValue Then
-                            If GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Trasparente Or GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.E_SERRASOLARE Then
+                            If GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Trasparente Or GridDispersioni(riga, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
 
 
                                 r22 = riga

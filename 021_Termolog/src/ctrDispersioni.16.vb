@@ -50,8 +50,8 @@ Partial Public Class ctrDispersioni
             For j As Int16 = r - 1 To 1 Step -1
                 If GridDispersioni(j, 15).Text <> "" AndAlso Not GridDispersioni(j, 15).CellValue Then
                     'ho  preso una coincidente che puo' detrarre; prendo la prima che incontro
-                    If GridDispersioni(j, 16).CellValue = E_TIPO_STRUTTURA.PARETE_DETRAZIONE_OK _
-                      Or GridDispersioni(j, 16).CellValue = E_TIPO_STRUTTURA.SOFFITTO_DETRAZIONE_OK Then
+                    If GridDispersioni(j, 16).CellValue = E_TIPO_STRUTTURA.STRUTTURA_OPACA _
+                      Or GridDispersioni(j, 16).CellValue = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                         indexStruttura = j
                         Exit For
                     End If
@@ -105,7 +105,7 @@ Partial Public Class ctrDispersioni
             End With
         End If
 
-        If strutturaCorrente.Tipo = E_TIPO_STRUTTURA.FINESTRA_NE Then
+        If strutturaCorrente.Tipo = E_TIPO_STRUTTURA.PONTE Then
             'qui va fatto passare l'elenco delle opache
             Dim lista_StrutturaOpaca As New List(Of clElementoComboOpaca)
             lista_StrutturaOpaca = EstraiListaOpache()

@@ -478,15 +478,15 @@ Partial Public Class ctrDispersioni
                             Case 0
                                 If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                                     ' With SoloTramezzi, only Tramezzo structures are kept.
-                                    If SoloTramezzi And Not (.versoEnum = ClGlobal.E_VERSO.Tramezzo) Then Continue For
+                                    If SoloTramezzi And Not (.versoEnum = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA) Then Continue For
                                     combo.Items.Add(Strutture_DammiNodo(n, tbPRECALCOLATA, chiavePARETE))
                                 End If
                         End Select
                     Case 1
                         Select Case .TipoOpaca
-                            Case clProprietaProgetto.E_TIPO_OPACA.MURO_AD_INTONACO
+                            Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                                 If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
-                                    If SoloTramezzi And Not (.versoEnum = ClGlobal.E_VERSO.Tramezzo) Then Continue For
+                                    If SoloTramezzi And Not (.versoEnum = ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA) Then Continue For
                                     combo.Items.Add(Strutture_DammiNodo(n, tbOPACA, chiavePARETE))
                                 End If
                         End Select
@@ -524,7 +524,7 @@ Partial Public Class ctrDispersioni
                         'infisso
                         If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                             Select Case .TipoPrecalcolata
-                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PRECALCOLATA
+                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                                     combo.Items.Add(Strutture_DammiNodo(n, tbPRECALCOLATA, chiavePORTA))
                                 Case Else
                                     'chiavePORTA
@@ -534,11 +534,11 @@ Partial Public Class ctrDispersioni
                     Case 1
                         'OPACHE
                         Select Case .TipoOpaca
-                            Case clProprietaProgetto.E_TIPO_OPACA.TRAMEZZO_NON_ABITABILE
+                            Case clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                             Case Else
                                 If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                                     Select Case .TipoOpaca
-                                        Case clProprietaProgetto.E_TIPO_OPACA.SOLETTA_TRA_ABITAZIONI_ITV
+                                        Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                                             combo.Items.Add(Strutture_DammiNodo(n, tbOPACA, chiavePORTA))
                                         Case Else
                                             'chiavePORTA
@@ -559,11 +559,11 @@ Partial Public Class ctrDispersioni
                 Select Case .Tipo
                     Case clProprietaProgetto.E_TIPO_STRUTTURA.OPACA
                         Select Case .TipoOpaca
-                            Case clProprietaProgetto.E_TIPO_OPACA.TRAMEZZO_NON_ABITABILE
+                            Case clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                             Case Else
                                 If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                                     Select Case .TipoOpaca
-                                        Case clProprietaProgetto.E_TIPO_OPACA.MURO_AD_INTONACO, clProprietaProgetto.E_TIPO_OPACA.SOLETTA_TRA_ABITAZIONI_IPV
+                                        Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                                             combo.Items.Add(Strutture_DammiNodo(n, tbOPACA, chiavePORTA))
                                         Case Else
                                             'chiavePORTA
@@ -626,17 +626,17 @@ Partial Public Class ctrDispersioni
                     Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
                         If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                             Select Case .TipoPrecalcolata
-                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.CONTROTERRA_TERRENO, clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
+                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO, clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
                                     combo.Items.Add(Strutture_DammiNodo(n, tbPRECALCOLATA, chiaveCOPERTURA))
                             End Select
                         End If
                     Case 1
                         Select Case .TipoOpaca
-                            Case clProprietaProgetto.E_TIPO_OPACA.TRAMEZZO_NON_ABITABILE
+                            Case clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                             Case Else
                                 If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                                     Select Case .TipoOpaca
-                                        Case clProprietaProgetto.E_TIPO_OPACA.COPERTURA_INTERMEDIA_PIANA_COP, clProprietaProgetto.E_TIPO_OPACA.COPERTURA_STANDARD
+                                        Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA, clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                                             combo.Items.Add(Strutture_DammiNodo(n, tbOPACA, chiaveCOPERTURA))
                                     End Select
                                 End If

@@ -44,7 +44,7 @@ Partial Public Class ctrDispersioni
                             combo.Items.Add(Strutture_DammiNodo(i, tbPRECALCOLATA, chiaveCOPERTURA))
                     End Select
                 Case E_TIPO_STRUTTURA.Opaca
-                    If stru.TipoOpaca <> E_TIPO_OPACA.PONTE_TERMICO Then
+                    If stru.TipoOpaca <> E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
                         ' Same ground rule as for precalculated structures, applied to opaque ones
                         ' other than thermal bridges.
                         If ClGlobal.prog.boolAnalitico_StruttureVersoTerreno And Not ClGlobal.edificio.PavimentiAutomatici And stru.verso.ToUpper = "TERRENO" Then GoTo piccolaParco
@@ -125,10 +125,10 @@ piccolaParco:
                 Case E_TIPO.OPACA, E_TIPO.PRECALCOLATA
                     If Ig1.listaOggettiSelezionati(i).IsOpaca = True Then Ig1.listaOggettiSelezionati(i).idDb = CLng(id)
 
-                Case E_TIPO.STRU_INTERNO
+                Case E_TIPO.PAVIMENTO
                     If Ig1.listaOggettiSelezionati(i).IsPavimento = True Then Ig1.listaOggettiSelezionati(i).idDb = CLng(id)
 
-                Case E_TIPO.STRU_V_TERRENO
+                Case E_TIPO.PONTE
                     If Ig1.listaOggettiSelezionati(i).IsPonte Then Ig1.listaOggettiSelezionati(i).idDb = CLng(id)
 
                 Case E_TIPO.FINESTRA
@@ -145,19 +145,19 @@ piccolaParco:
         On Error Resume Next
         Dim tt As clProprietaProgetto.E_TIPO_STRUTTURA
         Select Case cosa
-            Case E_TIPO.NELEMENTI
-                tt = E_TIPO_STRUTTURA.NELEMENTI
-            Case E_TIPO.STRU_INTERNO
+            Case E_TIPO.OPACA
+                tt = E_TIPO_STRUTTURA.STRUTTURA_OPACA
+            Case E_TIPO.PAVIMENTO
                 tt = E_TIPO_STRUTTURA.Opaca
-            Case E_TIPO.INVOLUCRO_RESISTENZA
-                tt = E_TIPO_STRUTTURA.Resistenza
-            Case E_TIPO.LOCALE
-                tt = E_TIPO_STRUTTURA.LOCALE
-            Case E_TIPO.GRAFICA
-                tt = E_TIPO_STRUTTURA.GRAFICA
+            Case E_TIPO.OPACA_PORTA
+                tt = E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
+            Case E_TIPO.OPACA_PARETE
+                tt = E_TIPO_STRUTTURA.STRU_VS_TERRENO
+            Case E_TIPO.FINESTRA
+                tt = E_TIPO_STRUTTURA.FINESTRA
             Case E_TIPO.FINESTRA
                 tt = E_TIPO_STRUTTURA.PONTE
-            Case E_TIPO.STRU_V_TERRENO
+            Case E_TIPO.PONTE
                 tt = E_TIPO_STRUTTURA.PRECALCOLATA
             Case E_TIPO.PRECALCOLATA
                 Dim pre As New Elementi.Precalcolata()
@@ -167,7 +167,7 @@ piccolaParco:
                 If pre.Capacita = 0 Then
                     MsgBox(My.Resources.Attenzione_Il_valore_della_cap & vbCrLf & My.Resources.Nel_calcolo_della_capacità_ter, MsgBoxStyle.Information, "TERMOLOG")
                 End If
-                tt = E_TIPO_STRUTTURA.STRUTTURA
+                tt = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
         End Select
         ' If cosa matches no case, tt keeps the enum's default value 0.
         RaiseEvent Struttura_Modifica(id, tt)

@@ -475,13 +475,13 @@ Partial Public Class ctrDispersioni
         Dim frm As IG.frmOstacolo = Nothing
         Select Case ig1.StrutturaCorrente.Tipo
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.OSTACOLO
-                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.OSTACOLO_SINGOLO, False)
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.OSTACOLO_VERTICALE
-                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.OSTACOLO_VERTICALE, False)
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.OSTACOLO_ORIZZONTALE
-                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.OSTACOLO_ORIZZONTALE, False)
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.OSTACOLO_LINEARE
-                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.OSTACOLO_SEGMENTO, False)
+                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.OSTACOLO, False)
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ALBERO
+                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.ALBERO, False)
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PILASTRO
+                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.PILASTRO, False)
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARAPETTO
+                frm = New IG.frmOstacolo(frmOstacolo.E_MODO_FRMOSTACOLO.PARAPETTO, False)
         End Select
 
         frm.Struttura = ig1.StrutturaCorrente

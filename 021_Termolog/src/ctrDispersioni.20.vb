@@ -21,14 +21,14 @@ Partial Public Class ctrDispersioni
 
                     If line.GUIDStruttura = guid Then
                         Select Case line.TipoPrecalcolata
-                            Case E_TIPO_PRECALCOLATA.PARETE_CONTROTER
-                                Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_PRECALCOLATA_SUPERFICIE)
+                            Case E_TIPO_PRECALCOLATA.E_COPERTURA
+                                Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
                             Case E_TIPO_PRECALCOLATA.PAVIMENTO
-                                Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_PRECALCOLATA_PAVIMENTO)
-                            Case E_TIPO_PRECALCOLATA.PARETE_VERSOTER
-                                Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_PRECALCOLATA_PARETE)
+                                Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
+                            Case E_TIPO_PRECALCOLATA.E_PARETE
+                                Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
                             Case E_TIPO_PRECALCOLATA.SOFFITTO
-                                Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_PRECALCOLATA_SOFFITTO)
+                                Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
                         End Select
                         Ig1.TERMOPAD_selezionestruttura(guid)
                         Exit For
@@ -41,7 +41,7 @@ Partial Public Class ctrDispersioni
         On Error Resume Next
         ' The mode switches even when no window matches the GUID. There is no Exit For, so every
         ' matching entry calls the selection.
-        Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_FINESTRA)
+        Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
         Dim line As STRUTTURA_STRUTTURE
         For index = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             line = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
@@ -57,7 +57,7 @@ Partial Public Class ctrDispersioni
     Private Sub Ig1_Termopad_ClicSuPonte(guid As String, combo As ComboBox) Handles Ig1.Termopad_ClicSuPonte
         On Error Resume Next
         ' As with windows, the mode is set before the search and every matching entry is selected.
-        Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONE_PONTE)
+        Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
         Dim line As STRUTTURA_STRUTTURE
         For index = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             line = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
@@ -167,11 +167,11 @@ Partial Public Class ctrDispersioni
                         ' Opaque structures with an opening share the KS colour key, while their
                         ' labels below are keyed with KA. Keys are prefix plus id, for example
                         ' "KS" & 12 gives "KS12".
-                        Case E_TIPO_STRUTTURA.OPACO, E_TIPO_STRUTTURA.OPACO_APERTURA
+                        Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                             Call Ig1.DizionarioColore.Add(tbOPACA & stru.id.ToString, elemGrafG)
                         Case E_TIPO_STRUTTURA.PRECALCOLATA
                             Call Ig1.DizionarioColore.Add(tbPRECALCOLATA & stru.id.ToString, elemGrafG)
-                        Case E_TIPO_STRUTTURA.STRUTTURA_CON_TERRENO
+                        Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                             Call Ig1.DizionarioColore.Add(tbSTRUVSTERRENO & stru.id.ToString, elemGrafG)
                         Case E_TIPO_STRUTTURA.PONTE
                             Call Ig1.DizionarioColore.Add(tbPONTE & stru.id.ToString, elemGrafG)
@@ -285,15 +285,15 @@ Partial Public Class ctrDispersioni
             Dim itm = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
             tmp = itm.Nome & vbNewLine & "U=" & Format(itm.U, Strumenti.Formattazione.FormatU)
             Select Case itm.Tipo
-                Case E_TIPO_STRUTTURA.OPACO
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     ' The thickness line is appended only when spessore is positive. Other types
                     ' get just name and U.
                     Call Ig1.DizionarioStrutture.Add(tbOPACA & itm.id.ToString, tmp & IIf(itm.spessore > 0, vbNewLine & "s=" & Format(itm.spessore, Strumenti.Formattazione.FormatSpessori) & " mm", ""))
-                Case E_TIPO_STRUTTURA.OPACO_APERTURA
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     Call Ig1.DizionarioStrutture.Add(tbOPACA_APERTURA & itm.id.ToString, tmp)
                 Case E_TIPO_STRUTTURA.PRECALCOLATA
                     Call Ig1.DizionarioStrutture.Add(tbPRECALCOLATA & itm.id.ToString, tmp)
-                Case E_TIPO_STRUTTURA.STRUTTURA_CON_TERRENO
+                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     Call Ig1.DizionarioStrutture.Add(tbSTRUVSTERRENO & itm.id.ToString, tmp)
                 Case E_TIPO_STRUTTURA.PONTE
                     Call Ig1.DizionarioStrutture.Add(tbPONTE & itm.id.ToString, tmp)
@@ -308,7 +308,7 @@ Partial Public Class ctrDispersioni
         For idLivello = 0 To Ig1.pEdificio.Livelli.Count - 1
             For index = 0 To Ig1.pEdificio.Livelli(idLivello).Strutture.Count - 1
                 line = Ig1.pEdificio.Livelli(idLivello).Strutture(index)
-                If line.Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ApportoAmbiente Then
+                If line.Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_LOCALE Then
                     ' A polygon with fewer than three points has no area. Continue For skips only
                     ' this structure and moves to the next one on the same level.
                     If line.Grafica.GetPoligono(0, 0) Is Nothing OrElse line.Grafica.GetPoligono(0, 0).Count < 3 Then Continue For
@@ -332,7 +332,7 @@ Partial Public Class ctrDispersioni
                     ' table prefix plus id, so they cannot collide with the structure keys.
                     Call Ig1.DizionarioStrutture.Add(line.GUID, tmp2)
                 Else
-                    If Ig1.pEdificio.Livelli(idLivello).Strutture(index).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ScambioConTerreno Then
+                    If Ig1.pEdificio.Livelli(idLivello).Strutture(index).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_ZONANON Then
                         If Ig1.pEdificio.Livelli(idLivello).Strutture(index).Grafica.GetPoligono(0, 0) Is Nothing OrElse Ig1.pEdificio.Livelli(idLivello).Strutture(index).Grafica.GetPoligono(0, 0).Count < 3 Then Continue For
                         tmp2 = ""
                         For idzona = 1 To Me.progettoCorrente.IstanzaProprieta.gb_numZoneNon
@@ -346,10 +346,10 @@ Partial Public Class ctrDispersioni
                         ' tells a found zone from an empty tmp2 followed by the area alone.
                         If Not tmp2.Contains(vbNewLine) Then tmp2 = tmp2 & vbNewLine & "IL LOCALE NON È STATO ASSEGNATO A NESSUNA ZONA CONFINANTE"
                         Call Ig1.DizionarioStrutture.Add(Ig1.pEdificio.Livelli(idLivello).Strutture(index).GUID, tmp2)
-                    ElseIf Ig1.pEdificio.Livelli(idLivello).Strutture(index).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SolareFotovoltaico Then
+                    ElseIf Ig1.pEdificio.Livelli(idLivello).Strutture(index).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_FOTOVOLTAICO Then
                         tmp2 = Archivi.ClGlobal.edificio.SolariFotovoltaici.Find(Ig1.pEdificio.Livelli(idLivello).Strutture(index).GUID_Fotovoltaico).Nome
                         Call Ig1.DizionarioStrutture.Add(Ig1.pEdificio.Livelli(idLivello).Strutture(index).GUID, tmp2)
-                    ElseIf Ig1.pEdificio.Livelli(idLivello).Strutture(index).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.solareTermico Then
+                    ElseIf Ig1.pEdificio.Livelli(idLivello).Strutture(index).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_TERMICO Then
                         tmp2 = Archivi.ClGlobal.edificio.SolariTermici.Find(Ig1.pEdificio.Livelli(idLivello).Strutture(index).GUID_Termico).Nome
                         Call Ig1.DizionarioStrutture.Add(Ig1.pEdificio.Livelli(idLivello).Strutture(index).GUID, tmp2)
                     Else

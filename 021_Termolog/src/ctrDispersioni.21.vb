@@ -212,7 +212,7 @@ Partial Public Class ctrDispersioni
                 nodo.Nodes(chiaveTERRENO).Nodes.Add(nodostru)
             ' ZNR and ZNR_VERSO_ESTERNO share the ZNR folder, while DA_ZNR_VERSO_ESTERNO has its
             ' own.
-            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.ZNR_VERSO_ESTERNO
+            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
                 nodo.Nodes(chiaveZNR).Nodes.Add(nodostru)
             Case ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                 nodo.Nodes(chiaveEDCONFRISC).Nodes.Add(nodostru)

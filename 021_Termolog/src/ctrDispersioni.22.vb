@@ -292,11 +292,11 @@ Partial Public Class ctrDispersioni
                         descrizione = "&&&S1"
                     Case Archivi.ClGlobal.E_VERSO.OVEST
                         descrizione = "&&&S2"
-                    Case Archivi.ClGlobal.E_VERSO.NORD, Archivi.ClGlobal.E_VERSO.NORDEST_NORDOVEST
+                    Case Archivi.ClGlobal.E_VERSO.NORD, Archivi.ClGlobal.E_VERSO.NORD_EST
                         descrizione = "&&&S3"
                     Case Archivi.ClGlobal.E_VERSO.SUD
                         descrizione = "&&&S4"
-                    Case Archivi.ClGlobal.E_VERSO.SUDEST_SUDOVEST
+                    Case Archivi.ClGlobal.E_VERSO.SUD_EST
                         descrizione = "&&&S5"
                     Case Archivi.ClGlobal.E_VERSO.ALTRO
                         descrizione = "&&&S6"
@@ -336,11 +336,11 @@ Partial Public Class ctrDispersioni
                         descrizione = "&&&S1"
                     Case ClGlobal.E_VERSO.OVEST
                         descrizione = "&&&S2"
-                    Case ClGlobal.E_VERSO.NORD, Archivi.ClGlobal.E_VERSO.NORDEST_NORDOVEST
+                    Case ClGlobal.E_VERSO.NORD, Archivi.ClGlobal.E_VERSO.NORD_EST
                         descrizione = "&&&S3"
                     Case ClGlobal.E_VERSO.SUD
                         descrizione = "&&&S4"
-                    Case ClGlobal.E_VERSO.SUDEST_SUDOVEST
+                    Case ClGlobal.E_VERSO.SUD_EST
                         descrizione = "&&&S5"
                     Case ClGlobal.E_VERSO.ALTRO
                         descrizione = "&&&S6"
@@ -385,11 +385,11 @@ Partial Public Class ctrDispersioni
                     descrizione = "&&&S1"
                 Case ClGlobal.E_VERSO.OVEST
                     descrizione = "&&&S2"
-                Case ClGlobal.E_VERSO.NORD, Archivi.ClGlobal.E_VERSO.NORDEST_NORDOVEST
+                Case ClGlobal.E_VERSO.NORD, Archivi.ClGlobal.E_VERSO.NORD_EST
                     descrizione = "&&&S3"
                 Case ClGlobal.E_VERSO.SUD
                     descrizione = "&&&S4"
-                Case ClGlobal.E_VERSO.SUDEST_SUDOVEST
+                Case ClGlobal.E_VERSO.SUD_EST
                     descrizione = "&&&S5"
                 Case ClGlobal.E_VERSO.ALTRO
                     descrizione = "&&&S6"

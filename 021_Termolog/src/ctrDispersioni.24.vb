@@ -278,7 +278,7 @@ Partial Public Class ctrDispersioni
                 If Not l_scenari Is Nothing AndAlso l_scenari.Count > 0 Then
                     For Each scenario In l_scenari
                         ' Scenarios of the three substitution types add no nodes.
-                        If scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.sostituzioneball OrElse scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.sostituzioneSameId OrElse scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.sostituzioneAltro Then Continue For
+                        If scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN4 OrElse scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN5 Then Continue For
                         ' This is set once per listed scenario, so the last non-skipped one
                         ' decides whether the unit node is expanded.
                         nodoUI.Expanded = scenario.Aperto
@@ -375,47 +375,47 @@ Partial Public Class ctrDispersioni
                     ' values set by earlier substitutions in this loop, and sostituzione_lm
                     ' changes none of them.
                     Select Case scenarioSel.Sostituzioni(i).EstensioneIntervento
-                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.piano_mq
+                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Selezione
                             listEstensioneS.Clear()
                             listEstensioneS.AddRange(scenarioSel.Sostituzioni(i).Estensione.ToArray)
-                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.isolamentosuperficie_mq
+                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Esposizione
                             listEstensioneE.Clear()
                             listEstensioneE.AddRange(scenarioSel.Sostituzioni(i).Estensione.ToArray)
-                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.sostituzione_mq
+                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Gruppo
                             listEstensioneSB.Clear()
                             listEstensioneSB.AddRange(scenarioSel.Sostituzioni(i).Estensione.ToArray)
-                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.sostituzione_lm
+                        Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto
                     End Select
                     ' tipoOpa is declared outside the loop, so cases that don't set it reuse the
                     ' previous substitution's value.
                     Dim tabella As String = tbOPACA
                     Select Case scenarioSel.Sostituzioni(i).TipoStruttura
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.struV
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                             tabella = tbSTRUVSTERRENO
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.muro_v_terreno
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTOSUTERRENO
                         Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                             tabella = tbPONTE
                             tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ponte_termico
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.vetro
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                             tabella = tbFINESTRA
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.muro_v_terreno
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pannello_solare_fotovoltaico
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTOSUTERRENO
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                             ' A negative IdPrima sends the lookup to the precalculated table
                             ' instead of the default.
                             If scenarioSel.Sostituzioni(i).IdPrima < 0 Then tabella = tbPRECALCOLATA
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solare_fotovoltaico
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solareTermico
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                             If scenarioSel.Sostituzioni(i).IdPrima < 0 Then tabella = tbPRECALCOLATA
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Solare_termico
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.heatpump
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_COPERTURA
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                             If scenarioSel.Sostituzioni(i).IdPrima < 0 Then tabella = tbPRECALCOLATA
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.HeatPump
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.caldaia
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                             If scenarioSel.Sostituzioni(i).IdPrima < 0 Then tabella = tbPRECALCOLATA
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.ImpiantoTermico
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.macchinaFrigorifera
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTO
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                             If scenarioSel.Sostituzioni(i).IdPrima < 0 Then tabella = tbPRECALCOLATA
-                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.impiantoRaffrescamento
+                            tipoOpa = Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_SOFFITTO
                         Case Else
                             If scenarioSel.Sostituzioni(i).IdPrima < 0 Then tabella = tbPRECALCOLATA
                     End Select

@@ -153,24 +153,24 @@ Partial Public Class ctrDispersioni
         ' the opaque-wall type, and both roof faces map to TETTO. Any other type leaves
         ' TipoStruttura at its default.
         Select Case Ig1.Selezione_GetTipo(ID)
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTOAPPOGGIATO, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETEAPPOGGIATA
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_APPOGGIATO
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_VERTICALE_OPACA, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PARETE_VERTICALE_TRASPARENTE_VETRO
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE_VERTICALE_OPACA
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTOSUTERRENO, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.MURO_CONTROTERRA
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PARETE_VETRATA
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SOFFITTO
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.CHIUSURATRASPARENTE
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CHIUSURA_TRASPARENTE
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_ISOLATO
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PAVIMENTO
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
             Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.SCALA
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SCALA
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.PAVIMENTO_INSERITO
-                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO_INSERITO
-            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_SUP, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_INF
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.INTERPIANO
+                nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
+            Case Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_COPERTURA, Archivi.ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.TETTO_INCLINATO
                 nuovaSostituzione.Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
         End Select
-        nuovaSostituzione.Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.tipoNuovo
+        nuovaSostituzione.Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         nuovaSostituzione.Sostituzione.IdPrima = ID
         ' "{0}" becomes either " intero edificio" or the unit name. The leading space is part of
         ' the first text.
@@ -184,7 +184,7 @@ Partial Public Class ctrDispersioni
         ' With nothing selected, EstensioneIntervento and Estensione are left as the new
         ' Sostituzione sets them.
         If Ig1.Seleziona_QualcosaèSelezionato Then
-            nuovaSostituzione.Sostituzione.EstensioneIntervento = Certificazione.Sostituzione.E_AZIONE_INTERVENTO.SelezioneSuDisegno
+            nuovaSostituzione.Sostituzione.EstensioneIntervento = Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Selezione
             nuovaSostituzione.Sostituzione.Estensione = New List(Of String)
             nuovaSostituzione.Sostituzione.Estensione.AddRange(Ig1.Selezione_GetLista().ToArray())
         End If
@@ -214,7 +214,7 @@ Partial Public Class ctrDispersioni
             scenari.Carica(True, "")
             ' An opaque vertical wall goes to a potenziaReiventia scenario and every other
             ' structure type goes to a nuovoRiscaldamento scenario.
-            Dim tiporen As Certificazione.Scenario.E_TIPO_REN = IIf(Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE_VERTICALE_OPACA, Certificazione.Scenario.E_TIPO_REN.potenziaReiventia, Certificazione.Scenario.E_TIPO_REN.nuovoRiscaldamento)
+            Dim tiporen As Certificazione.Scenario.E_TIPO_REN = IIf(Sostituzione.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Certificazione.Scenario.E_TIPO_REN.REN2, Certificazione.Scenario.E_TIPO_REN.REN1)
             Dim ListaScenariCandidati As List(Of Certificazione.Scenario)
             If (progettoCorrente.SuperBonus) Then
                 ListaScenariCandidati = scenari.FindAll(Function(scenario) scenario.TipoDiIntervento = tiporen)

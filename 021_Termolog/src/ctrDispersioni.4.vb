@@ -55,7 +55,7 @@ Partial Public Class ctrDispersioni
             Case tbPONTE
                 tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
             Case tbSTRUVSTERRENO
-                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_CONTATTO
+                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
             Case tbPRECALCOLATA
                 tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 'Verifico che Capacità sia diverso da 0, altrimenti do un avviso! Perchè di default viene messa la trasmittanza con capacità a 0
@@ -150,7 +150,7 @@ Partial Public Class ctrDispersioni
         Select Case Archivi.ClGlobal.VERSO_DaStringaAEnum(infos_struttura.verso)
             ' This orientation needs at least one unheated zone with TipoZNR 0 or 1. With no
             ' unheated zones the loop never runs and the drop is refused.
-            Case Archivi.ClGlobal.E_VERSO.V_TRASP_N, Archivi.ClGlobal.E_VERSO.V_TRASP_N_NO
+            Case Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                 Dim zoneAccettate_A_NUOVALINEA As Boolean = False
                 For i As Short = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
                     With progettoCorrente.IstanzaProprieta.gb_ZoneNon(i)
@@ -167,7 +167,7 @@ Partial Public Class ctrDispersioni
                     Exit Sub
                 End If
             ' This orientation needs an unheated zone with TipoZNR 2 instead.
-            Case Archivi.ClGlobal.E_VERSO.V_TRASP_NO
+            Case Archivi.ClGlobal.E_VERSO.SERRA_SOLARE
                 Dim zoneAccettate_A_NUOVALINEA_NO As Boolean = False
                 For i As Short = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
                     With progettoCorrente.IstanzaProprieta.gb_ZoneNon(i)
@@ -186,7 +186,7 @@ Partial Public Class ctrDispersioni
             ' Under the analytic adjacent-zones method, the target row must have no boolSonda flag
             ' and a zone with TipoZNR 0 or 1 must exist. Otherwise the drop needs
             ' Conta_SerreSolari above 0 or SuperBonus set.
-            Case Archivi.ClGlobal.E_VERSO.V_VERT_ORIZ
+            Case Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                 'Zone confinanti: NON abbiamo strutture verticali/orizzontali
                 If progettoCorrente.boolAnalitico_ZoneConfinanti Then
                     If boolSonda > 0 Then
@@ -216,7 +216,7 @@ Partial Public Class ctrDispersioni
                         Exit Sub
                     End If
                 End If
-            Case Archivi.ClGlobal.E_VERSO.V_COPERTA
+            Case Archivi.ClGlobal.E_VERSO.ESTERNO
                 ' Under the analytic adjacent-zones method, only opaque and precalculated
                 ' structures are blocked here; other types pass.
                 If infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
@@ -275,12 +275,12 @@ Partial Public Class ctrDispersioni
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     ' Structures stored with an excluded ground type open the dialog with
                     ' RadioEscludi already checked.
-                    If infos_struttura.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.CONTROTERRA_ESCLUSO Or _
+                    If infos_struttura.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.TERRENO_ESCLUSO Or _
                        infos_struttura.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.TERRENO_ESCLUSO Then
                         m1.RadioEscludi.Checked = True
                     End If
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
-                    If infos_struttura.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.EVENTUALE_CONTR_TERR_ESCLUSO Or _
+                    If infos_struttura.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.TERRENO_ESCLUSO Or _
                        infos_struttura.TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.TERRENO_ESCLUSO Then
                         m1.RadioEscludi.Checked = True
                     End If

@@ -304,7 +304,7 @@ Partial Public Class ctrDispersioni
 
         ss.CtrConfrontaIntervento1.Sostituzione = New Archivi.Certificazione.Sostituzione
 
-        ss.CtrConfrontaIntervento1.Sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_OPACO
+        ss.CtrConfrontaIntervento1.Sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
 
 
         If ss.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
@@ -332,18 +332,18 @@ Partial Public Class ctrDispersioni
 
             For i As Integer = 0 To ss.scenarioSelezionato.Sostituzioni.Count - 1
 
-                If ss.scenarioSelezionato.Sostituzioni(i).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_OPACO Then
+                If ss.scenarioSelezionato.Sostituzioni(i).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                     Dim sostituzione As Archivi.Certificazione.Sostituzione = ss.scenarioSelezionato.Sostituzioni(i)
 
                     Dim struttura As STRUTTURA_STRUTTURE = Nothing
 
                     Select Case sostituzione.TipoStruttura
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOLAIO
-                            struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_STRATIGRAFIA_ORIZZONTALE, sostituzione.IdDopo, True)
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CONFINANTE_CON_ZONA_DISABITATA,
-                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE_VERSO_AMBIENTE,
-                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE_CONFINANTE_NON_RISCALDATO,
-                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_BASAMENTO,
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
+                            struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURA_OPACA, sostituzione.IdDopo, True)
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                             Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA,
                              Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
@@ -352,16 +352,16 @@ Partial Public Class ctrDispersioni
                             ' layering. A negative id searches structures bordering an unheated
                             ' zone, using the id made positive. Zero finds nothing.
                             If sostituzione.IdDopo > 0 Then
-                                struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_STRATIGRAFIA_VERTICALE_IN_CONTROTERRA, sostituzione.IdDopo, True)
-                                If struttura Is Nothing Then struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_STRATIGRAFIA_VERTICALE, sostituzione.IdDopo, True)
+                                struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, sostituzione.IdDopo, True)
+                                If struttura Is Nothing Then struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURA_OPACA, sostituzione.IdDopo, True)
                             End If
                             If sostituzione.IdDopo < 0 Then
-                                struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_CONFINANTE_CON_ZONA_DISABITATA, -sostituzione.IdDopo, True)
+                                struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, -sostituzione.IdDopo, True)
                             End If
                         Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
-                            struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_PONTE_TERMICO_ORIZZONTALE_STRUTTURA, sostituzione.IdDopo, True)
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO_SOLAIO_VERSO_AMBIENTI_DISABITATI
-                            struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.E_PONTE_TERMICO_ORIZZONTALE_VERTICALE, sostituzione.IdDopo, True)
+                            struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRU_VS_TERRENO, sostituzione.IdDopo, True)
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
+                            struttura = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(E_TIPO_STRUTTURA.STRUTTURA_OPACA, sostituzione.IdDopo, True)
                     End Select
 
                     ' An empty structure stands in when none was found, so the dimension arguments
@@ -417,7 +417,7 @@ Partial Public Class ctrDispersioni
             ' A negative IdPrima marks a structure bordering an unheated zone, the same
             ' negative-id rule the scenario branch follows.
             If sostituzione.IdPrima < 0 Then
-                sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CONFINANTE_CON_ZONA_DISABITATA
+                sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
             End If
             Archivi.Certificazione.Sostituzione.SostituisciUnaStruttura(False, ClGlobal.edificio, nomeCertificazione, progettoCorrente, Programma.Nome_dbRelazioneCorrente(foldertemp),
                                       sostituzione, True, Nothing)

@@ -84,8 +84,8 @@ Partial Public Class ctrDispersioni
                 End If
             Next
             ' Column 16 holds the structure type; these two types cannot take subtractions.
-            If (GridDispersioni(rowToDetract, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.E_CASSONETTO_CON_VETROCAMERA) Or
-               (GridDispersioni(rowToDetract, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.E_STRU_VETRATA_VERS_AMBIENTE_APERTO_ENTRO_TERRENO) Then
+            If (GridDispersioni(rowToDetract, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA) Or
+               (GridDispersioni(rowToDetract, 16).CellValue = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE) Then
                 MsgBox(My.Resources.Non_è_possibile_detrarre_una_s, MsgBoxStyle.Information, "TERMOLOG")
                 Exit Sub
             End If
@@ -354,7 +354,7 @@ Partial Public Class ctrDispersioni
     End Sub
 
     Private Sub btnAggiungi_Click(sender As Object, e As EventArgs) Handles btnAggiungi.Click
-        RaiseEvent SelezionaStrutture(SingoloElementoImpianto.E_TIPO.E_PARAMETRO_DISPERSIONI)
+        RaiseEvent SelezionaStrutture(SingoloElementoImpianto.E_TIPO.OPACA)
     End Sub
 
     Private Sub btnInserisciInTabella_Click(sender As Object, e As EventArgs) Handles btnInserisciInTabella.Click

@@ -160,7 +160,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
         ' EdificioERI is used only when GUID_EI equals the building GUID, which Init sets when
         ' forzaNascondiUI is True. Otherwise the calculation runs as Solo_ImpiantoEstivo for the
         ' selected system.
-        Dim QUANTO_Calcolo As ClGlobal.E_QUANTO_CALCOLO = IIf(GUID_EI = ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.EdificioERI, ClGlobal.E_QUANTO_CALCOLO.Solo_ImpiantoEstivo)
+        Dim QUANTO_Calcolo As ClGlobal.E_QUANTO_CALCOLO = IIf(GUID_EI = ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare)
 
         Select Case Cosa
 
@@ -230,9 +230,9 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                     ' When the lighting rooms match the heating rooms, the calculation runs per
                     ' room; otherwise it runs per lighting environment.
                     If ClGlobal.prog.AmbientiIlluminazioneCoincidonoH_2013 Then
-                        If stepProgress Is Nothing Then istanzaILL = New clIlluminazione_Locali(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Illuminazione) Else istanzaILL = New clIlluminazione_Locali(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Illuminazione, stepProgress.Progress, stepProgress.LabelStato)
+                        If stepProgress Is Nothing Then istanzaILL = New clIlluminazione_Locali(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO) Else istanzaILL = New clIlluminazione_Locali(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, stepProgress.Progress, stepProgress.LabelStato)
                     Else
-                        If stepProgress Is Nothing Then istanzaILL = New clIlluminazione_AmbientiDiIlluminazione(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Illuminazione) Else istanzaILL = New clIlluminazione_AmbientiDiIlluminazione(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Illuminazione, stepProgress.Progress, stepProgress.LabelStato)
+                        If stepProgress Is Nothing Then istanzaILL = New clIlluminazione_AmbientiDiIlluminazione(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO) Else istanzaILL = New clIlluminazione_AmbientiDiIlluminazione(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, GUID_EI, QUANTO_Calcolo, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, stepProgress.Progress, stepProgress.LabelStato)
                     End If
 
                     istanzaILL.mostraStato = True
@@ -251,7 +251,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                     ' The daylight factor runs no calculation and reads only the lit zones from
                     ' the database.
                     ZoneRiscaldate = New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp)
-                    ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.SoloILLUMINATE, ClGlobal.edificio, GUID_EI, True, True)
+                    ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, GUID_EI, True, True)
                 End If
 
                 MostraGrid()

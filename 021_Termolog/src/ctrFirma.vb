@@ -362,15 +362,15 @@ Public Class ctrFirma
                     bollette = pDiagnosi.BolletteBIOMASSA_solida
                 Case clCombustibile.E_CATEGORIA.CARBONE
                     bollette = pDiagnosi.BolletteCARBONE
-                Case clCombustibile.E_CATEGORIA.ELETTRICITA
+                Case clCombustibile.E_CATEGORIA.Energia_elettrica
                     bollette = pDiagnosi.BolletteELETTRICITA
                 Case clCombustibile.E_CATEGORIA.GASOLIO
                     bollette = pDiagnosi.BolletteGASOLIO
-                Case clCombustibile.E_CATEGORIA.GAS
+                Case clCombustibile.E_CATEGORIA.Gas_naturale
                     bollette = pDiagnosi.BolletteGAS
                 Case clCombustibile.E_CATEGORIA.GPL
                     bollette = pDiagnosi.BolletteGPL
-                Case clCombustibile.E_CATEGORIA.OLIO
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile
                     bollette = pDiagnosi.BolletteOLIO
                 Case clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                     bollette = pDiagnosi.BolletteRIFIUTI_SOLIDI_URBANI
@@ -411,16 +411,16 @@ Public Class ctrFirma
                     bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.BIOMASSA_solida, "")
                 Case clCombustibile.E_CATEGORIA.CARBONE
                     bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.CARBONE, "")
-                Case clCombustibile.E_CATEGORIA.ELETTRICITA
-                    bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.ELETTRICITA, "")
+                Case clCombustibile.E_CATEGORIA.Energia_elettrica
+                    bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Energia_elettrica, "")
                 Case clCombustibile.E_CATEGORIA.GASOLIO
                     bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GASOLIO, "")
-                Case clCombustibile.E_CATEGORIA.GAS
-                    bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GAS, "")
+                Case clCombustibile.E_CATEGORIA.Gas_naturale
+                    bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Gas_naturale, "")
                 Case clCombustibile.E_CATEGORIA.GPL
                     bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.GPL, "")
-                Case clCombustibile.E_CATEGORIA.OLIO
-                    bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.OLIO, "")
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile
+                    bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.Olio_combustibile, "")
                 Case clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
                     bollette = ClGlobal.edificio.GetBolletta(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI, "")
                 Case clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
@@ -861,13 +861,13 @@ Public Class ctrFirma
         br(5) = New BrushInfo(GradientStyle.None, Color.FromArgb(255, 204, 102), Color.FromArgb(255, 204, 102))
 
         Dim curva As Integer = cmbCurva.SelectedIndex
-        Dim c As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO))
+        Dim c As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H))
         Dim b As BrushInfo = New BrushInfo(GradientStyle.None, c, c)
         Dim c2 As Color = Color.FromArgb(100, c.R, c.G, c.B)
         Dim b2 As BrushInfo = New BrushInfo(GradientStyle.None, c2, c2)
-        Dim ch As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO))
+        Dim ch As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C))
         Dim bh As BrushInfo = New BrushInfo(GradientStyle.None, ch, ch)
-        Dim cw As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA))
+        Dim cw As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W))
         Dim bw As BrushInfo = New BrushInfo(GradientStyle.None, cw, cw)
         Dim c2w As Color = Color.FromArgb(100, cw.R, cw.G, cw.B)
         Dim b2w As BrushInfo = New BrushInfo(GradientStyle.None, c2w, c2w)
@@ -1470,7 +1470,7 @@ Public Class ctrFirma
         Dim qh(11) As Double
         Dim tempsc(11) As Double
         Dim durs(11) As Single
-        With New clSalvataggio_Involucro_2013(0, 0, ClGlobal.E_COME_CALCOLO_INVOLUCRO.estratto, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, "", False, False, "", False)
+        With New clSalvataggio_Involucro_2013(0, 0, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, "", False, False, "", False)
             .CaricaDaXML()
             For i As Integer = 0 To .outINV_ZoneRiscaldate.Count - 1
                 ' temp1 and tempsc are reused for every zone, so each copy has to cover all 12
@@ -1540,7 +1540,7 @@ Public Class ctrFirma
         Dim temps(11) As Double
         Dim NumeroUnitaIm As Integer
 
-        With New clSalvataggio_Involucro_2013(0, 0, ClGlobal.E_COME_CALCOLO_INVOLUCRO.estratto, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, "", False, False, "", False)
+        With New clSalvataggio_Involucro_2013(0, 0, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, "", False, False, "", False)
             .CaricaDaXML()
 
             For i As Integer = 0 To .outINV_ZoneRiscaldate.Count - 1

@@ -69,7 +69,7 @@ Partial Class ctrFirmaCombustibile
         '
         'gridLetture
         '
-        Me.gridLetture.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Smart
+        Me.gridLetture.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.gridLetture.AllowDrop = True
         GridBaseStyle1.Name = "Standard"
         GridBaseStyle1.StyleInfo.Font.Facename = "Segoe UI"

@@ -434,22 +434,22 @@ Public Class ctrFirmaCombustibile
                 Case clCombustibile.E_CATEGORIA.Carbone
                     bollette = pDiagnosi.BolletteCARBONE
 
-                Case clCombustibile.E_CATEGORIA.Elettricita
+                Case clCombustibile.E_CATEGORIA.Energia_elettrica
                     bollette = pDiagnosi.BolletteELETTRICITA
 
                 Case clCombustibile.E_CATEGORIA.GASolio
                     bollette = pDiagnosi.BolletteGASOLIO
 
-                Case clCombustibile.E_CATEGORIA.Gas
+                Case clCombustibile.E_CATEGORIA.Gas_naturale
                     bollette = pDiagnosi.BolletteGAS
 
                 Case clCombustibile.E_CATEGORIA.GPL
                     bollette = pDiagnosi.BolletteGPL
 
-                Case clCombustibile.E_CATEGORIA.OLIO
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile
                     bollette = pDiagnosi.BolletteOLIO
 
-                Case clCombustibile.E_CATEGORIA.RSU
+                Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                     bollette = pDiagnosi.BolletteRIFIUTI_SOLIDI_URBANI
 
                 Case clCombustibile.E_CATEGORIA.TElERAFFRESCAMENTO
@@ -469,22 +469,22 @@ Public Class ctrFirmaCombustibile
                 Case clCombustibile.E_CATEGORIA.Carbone
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
-                Case clCombustibile.E_CATEGORIA.Elettricita
+                Case clCombustibile.E_CATEGORIA.Energia_elettrica
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.GASolio
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
-                Case clCombustibile.E_CATEGORIA.Gas
+                Case clCombustibile.E_CATEGORIA.Gas_naturale
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.GPL
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
-                Case clCombustibile.E_CATEGORIA.OLIO
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
-                Case clCombustibile.E_CATEGORIA.RSU
+                Case clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                     bollette = edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.TElERAFFRESCAMENTO

@@ -12,13 +12,13 @@ Public Class ctrFirmaOrario
     Private WithEvents ctrConsumi1 As ctrFirmaCombustibile
 
     Private colori(5) As Syncfusion.Drawing.BrushInfo
-    Private coloreH As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Riscaldamento))
+    Private coloreH As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H))
     ''' <summary>
     ''' Translucent copies (alpha 100) are used for the individual hourly points; the opaque colours
     ''' are used for lines and the max-min envelope.
     ''' </summary>
     Private coloreH2 As Color = Color.FromArgb(100, coloreH.R, coloreH.G, coloreH.B)
-    Private coloreC As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.Raffrescamento))
+    Private coloreC As Color = System.Drawing.ColorTranslator.FromHtml(clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C))
     Private coloreC2 As Color = Color.FromArgb(100, coloreC.R, coloreC.G, coloreC.B)
     Private brushC, brushH2, brushH, brushC2 As Syncfusion.Drawing.BrushInfo
     '------------------------------------------------------------------------------

@@ -259,7 +259,7 @@ Partial Public Class ctrGEN_Biomassa
                         ' panels and stoves keep it at the control's own width.
                         cmbTipologiaPolivalente.DropDownWidth = 550
                         cmbAccumuloPolivalente.Visible = True
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.PannelloRadiante, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Stufa
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                         lblTipologiaPolivalente.Text = "Controllo dell'aria"
 
                         cmbTipologiaPolivalente.Items.Add("Controllo manuale dell’aria comburente")

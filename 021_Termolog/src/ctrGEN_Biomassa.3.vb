@@ -28,15 +28,15 @@ Partial Public Class ctrGEN_Biomassa
 
         ' The simplified method shows the simplified-details and installation panels and hides the
         ' general details panel. Each of the other methods does the reverse.
-        ExpandablePanelDettagliSemplificato.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO)
-        ExpandablePanelInstallazione.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO)
-        ExpandablePanelDettagli.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO)
+        ExpandablePanelDettagliSemplificato.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato)
+        ExpandablePanelInstallazione.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato)
+        ExpandablePanelDettagli.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato)
 
         ' B2 belongs only to the annual analytic method. B3 and the losses panel belong only to
         ' the simplified analytic method.
-        FrameB2.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_Analitico_Annuale)
-        FrameB3.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_Analitico_Semplificato)
-        ExpandablePanelPerdite.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_Analitico_Semplificato)
+        FrameB2.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2)
+        FrameB3.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3)
+        ExpandablePanelPerdite.Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3)
 
         ExpandablePanelCaratteristiche.Expanded = True
         ExpandablePanelDettagli.Expanded = True
@@ -60,15 +60,15 @@ Partial Public Class ctrGEN_Biomassa
         'TEMPERATURE DI MANDATA RITORNO IN ESPORTA FILE
         '*********************************************************
         Select Case istanzaGeneratore.Servizio
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 FrameTMandata_Ritorno_Visible = True
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACSeRiscaldamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 ' With combined heating and hot water, supply and return temperatures apply only
                 ' to the simplified method.
-                FrameTMandata_Ritorno_Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO)
+                FrameTMandata_Ritorno_Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato)
             ' For cooling the flag keeps its current value, which is False unless an earlier call
             ' set it.
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 'Nulla... rimane False 
         End Select
 
@@ -76,22 +76,22 @@ Partial Public Class ctrGEN_Biomassa
         'TEMPERATURE DI PRELIEVO E MISCELATA PER ACS IN ESPORTA FILE
         '*********************************************************
         Select Case istanzaGeneratore.Servizio
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 FrameTACS_B2_B3_Visible = False
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 ' Hot-water draw and mixed temperatures apply to every method except the
                 ' simplified one.
-                FrameTACS_B2_B3_Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO)
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACSeRiscaldamento
-                FrameTACS_B2_B3_Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO)
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                FrameTACS_B2_B3_Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato)
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                FrameTACS_B2_B3_Visible = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato)
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
         End Select
 
         ' The list is cleared first so that repeated calls do not duplicate the entries.
         cmbTipoGeneratore.Items.Clear()
 
         Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
-            Case Termolog.Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_SEMPLIFICATO
+            Case Termolog.Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
 
                 cmbTipoGeneratore.Items.Add("Termocamini, termostufe e termocucine a biomassa a caricamento manuale")
                 cmbTipoGeneratore.Items.Add("Generatori di calore a biomassa a caricamento manuale aspirati e con ventilatore")
@@ -99,13 +99,13 @@ Partial Public Class ctrGEN_Biomassa
                 cmbTipoGeneratore.Items.Add("Generatori di calore a biomassa a condensazione a caricamento automatico con ventilatore")
                 cmbTipoGeneratore.Items.Add("Caminetti, inserti a focolare chiuso, stufe e cucine a caricamento manuale")
 
-            Case Termolog.Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_Analitico_Annuale
+            Case Termolog.Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
 
                 cmbTipoGeneratore.Items.Add("Generatore standard")
                 cmbTipoGeneratore.Items.Add("Generatore a bassa temperatura")
                 cmbTipoGeneratore.Items.Add("Generatore a condensazione")
 
-            Case Termolog.Archivi.clProgetto.METODO_DI_CALCOLO.Metodo_Analitico_Semplificato
+            Case Termolog.Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
 
                 cmbTipoGeneratore.Items.Add("Generatore standard monostadio")
                 cmbTipoGeneratore.Items.Add("Generatore standard multistadio")
@@ -135,7 +135,7 @@ Partial Public Class ctrGEN_Biomassa
 
 
         ' Only the fuels in the Solo_Gasolio_Metano_Pellet_GPL group are offered.
-        TERMOLOG.Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, TERMOLOG.Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.Solo_Gasolio_Metano_Pellet_GPL)
+        TERMOLOG.Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, TERMOLOG.Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.TUTTI_FONDAMENTALI)
 
 
         ' This runs after both combos are filled, so it finds their items already present.

@@ -134,8 +134,8 @@ Partial Public Class ctrGEN_Biomassa
         Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
             Case clProgetto.METODO_DI_CALCOLO.SEMPLIFICATO
                 istanzaGeneratore.Locked = lockPn_Semp.Locked
-            Case clProgetto.METODO_DI_CALCOLO.ANALITICO
-            Case clProgetto.METODO_DI_CALCOLO.GIA_ISTALLATO
+            Case clProgetto.METODO_DI_CALCOLO.Analitico_B2
+            Case clProgetto.METODO_DI_CALCOLO.Analitico_B3
         End Select
 
         ' The modified flag is cleared only after every field has been copied.

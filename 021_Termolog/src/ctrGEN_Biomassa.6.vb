@@ -298,7 +298,7 @@ Partial Public Class ctrGEN_Biomassa
         ' 11/03/2008 sets correction factors and test temperatures. The appendix method delegates
         ' to PreparaPerTipologia_B3.
         Select Case (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione)
-            Case Archivi.clProgetto.METODO_DI_CALCOLO.EMISSIONI_VECCHIO_DPR412
+            Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
                 VisualizzachkConVentilatore_Semplificato()
                 Select Case (cmbTipoGeneratore.SelectedIndex)
                     Case 0 'caldaia murale acqua calda
@@ -383,7 +383,7 @@ Partial Public Class ctrGEN_Biomassa
                 ' directly.
                 txtFi_gn_Pn_Semp_Changed(Nothing, EventArgs.Empty)
 
-            Case Archivi.clProgetto.METODO_DI_CALCOLO.DM_11_marzo2008
+            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
                 Select Case (cmbTipoGeneratore.SelectedIndex)
                     Case 0, 1 '<Item>caldaia murale acqua calda</Item>
                         ' Types without a case keep whatever correction factor is already in the
@@ -411,7 +411,7 @@ Partial Public Class ctrGEN_Biomassa
                 ' Runs after the defaults above so the recalculated values use the new type.
                 AggiornaCalcoliB2()
 
-            Case Archivi.clProgetto.METODO_DI_CALCOLO.D_Lgs_192_Appendice
+            Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
                 PreparaPerTipologia_B3()
 
         End Select

@@ -77,7 +77,7 @@ Partial Public Class ctrGEN_Biomassa
 
         ' The archive is filtered by fluid: water for hot-water plants, air for anything else. The
         ' Using block disposes of the form once the import is finished.
-        Using frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE, IIf(tipoCentrale = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.acqua_calda, Generatore.E_FLUIDO.acqua, Generatore.E_FLUIDO.aria), True, False, centralescelta, False)
+        Using frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE, IIf(tipoCentrale = Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, Generatore.E_FLUIDO.acqua, Generatore.E_FLUIDO.aria), True, False, centralescelta, False)
 
             frm.StoSelezionandoGeneratore = True
             frm.ShowDialog()
@@ -144,7 +144,7 @@ Partial Public Class ctrGEN_Biomassa
                 Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
 
 
-                    Case TERMOLOG.Archivi.clProgetto.METODO_DI_CALCOLO.luglio_compare
+                    Case TERMOLOG.Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
 
                         '   Metodo A = tutto
                         If gen_da_importare.Tipologia = Generatore.E_TIPOLOGIA_GEN.stufa_camino Then
@@ -154,7 +154,7 @@ Partial Public Class ctrGEN_Biomassa
                             ' The combo index is the Tipologia value itself, so the combo items
                             ' must stay in enum order. Values below tradievlarix, or from
                             ' generatoredearia upward, fall back to tradievlarix.
-                            cmbTipoGeneratore.SelectedIndex = IIf(gen_da_importare.Tipologia >= Generatore.E_TIPOLOGIA_GEN.generatoredearia Or gen_da_importare.Tipologia < Generatore.E_TIPOLOGIA_GEN.tradievlarix, Generatore.E_TIPOLOGIA_GEN.tradievlarix, gen_da_importare.Tipologia)
+                            cmbTipoGeneratore.SelectedIndex = IIf(gen_da_importare.Tipologia >= Generatore.E_TIPOLOGIA_GEN.generatoredearia Or gen_da_importare.Tipologia < Generatore.E_TIPOLOGIA_GEN.TIPOA, Generatore.E_TIPOLOGIA_GEN.TIPOA, gen_da_importare.Tipologia)
 
                             Select Case indicecamp
 
@@ -221,13 +221,13 @@ Partial Public Class ctrGEN_Biomassa
                                 Case Generatore.E_FUNZIONAMENTO.ON_OFF
                                     cmbF5.SelectedIndex = 0
                                     chkModulante.Checked = False
-                                Case Generatore.E_FUNZIONAMENTO.modulazione
+                                Case Generatore.E_FUNZIONAMENTO.MULTISTADIO_MODULANTE
                                     cmbF5.SelectedIndex = 1
                                     chkModulante.Checked = True
                             End Select
 
                             ' Every fan type except sprovvisto counts as having a fan.
-                            If gen_da_importare.TipoVentilatore = Generatore.E_TIPOVENTILATORE.sprovvisto Then
+                            If gen_da_importare.TipoVentilatore = Generatore.E_TIPOVENTILATORE.NESSUN_VENTILATORE Then
                                 chkConVentilatore.Checked = False
                             Else
                                 chkConVentilatore.Checked = True
@@ -249,10 +249,10 @@ Partial Public Class ctrGEN_Biomassa
                         End If
 
 
-                    Case TERMOLOG.Archivi.clProgetto.METODO_DI_CALCOLO.metodo_ispra
+                    Case TERMOLOG.Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
 
                         '   Metodo B = UNI-TS
-                        cmbTipoGeneratore.SelectedIndex = IIf(gen_da_importare.Tipologia >= Generatore.E_TIPOLOGIA_GEN.generatoredearia Or gen_da_importare.Tipologia < Generatore.E_TIPOLOGIA_GEN.tradievlarix, Generatore.E_TIPOLOGIA_GEN.tradievlarix, gen_da_importare.Tipologia)
+                        cmbTipoGeneratore.SelectedIndex = IIf(gen_da_importare.Tipologia >= Generatore.E_TIPOLOGIA_GEN.generatoredearia Or gen_da_importare.Tipologia < Generatore.E_TIPOLOGIA_GEN.TIPOA, Generatore.E_TIPOLOGIA_GEN.TIPOA, gen_da_importare.Tipologia)
 
                         Select Case indicecamp
 
@@ -293,7 +293,7 @@ Partial Public Class ctrGEN_Biomassa
                             txtW_aux_Pint.Text = Format(gen_da_importare.Dati30.WTot, "0.00")
                         End If
 
-                        If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.soffiata Then
+                        If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.ARIASOFFIATA Then
                             RadioBruciatoreAriaSoffiata.Checked = True
                             RadioBruciatoreAtmosferico.Checked = False
                         Else
@@ -307,11 +307,11 @@ Partial Public Class ctrGEN_Biomassa
                         Select Case gen_da_importare.Installazione
                             Case Generatore.E_INSTALLAZIONE_GEN.esterno
                                 cmbUbicazioneGeneratore.SelectedIndex = 2
-                            Case Generatore.E_INSTALLAZIONE_GEN.interno_riscaldato
+                            Case Generatore.E_INSTALLAZIONE_GEN.INTERNO
                                 cmbUbicazioneGeneratore.SelectedIndex = 0
-                            Case Generatore.E_INSTALLAZIONE_GEN.interno_non_riscaldato
+                            Case Generatore.E_INSTALLAZIONE_GEN.CENTRALE
                                 cmbUbicazioneGeneratore.SelectedIndex = 1
-                            Case Generatore.E_INSTALLAZIONE_GEN.scoperto_non_riparato
+                            Case Generatore.E_INSTALLAZIONE_GEN.ESTERNO
                                 cmbUbicazioneGeneratore.SelectedIndex = 0
                         End Select
 
@@ -319,10 +319,10 @@ Partial Public Class ctrGEN_Biomassa
                         txtW_aux_Po.Text = Format(gen_da_importare.Dati0.WTot, "0.00")
 
 
-                    Case TERMOLOG.Archivi.clProgetto.METODO_DI_CALCOLO.BIOMASSE
+                    Case TERMOLOG.Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
 
                         '   Metodo C = tutto
-                        cmbTipoGeneratore.SelectedIndex = IIf(gen_da_importare.Tipologia >= Generatore.E_TIPOLOGIA_GEN.generatoredearia Or gen_da_importare.Tipologia < Generatore.E_TIPOLOGIA_GEN.tradievlarix, Generatore.E_TIPOLOGIA_GEN.tradievlarix, gen_da_importare.Tipologia)
+                        cmbTipoGeneratore.SelectedIndex = IIf(gen_da_importare.Tipologia >= Generatore.E_TIPOLOGIA_GEN.generatoredearia Or gen_da_importare.Tipologia < Generatore.E_TIPOLOGIA_GEN.TIPOA, Generatore.E_TIPOLOGIA_GEN.TIPOA, gen_da_importare.Tipologia)
 
                         Select Case indicecamp
 
@@ -358,7 +358,7 @@ Partial Public Class ctrGEN_Biomassa
                         ' selection.
                         If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.atmosferico Then
                             cmbB3_B18.SelectedIndex = 0
-                        ElseIf gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.soffiata Then
+                        ElseIf gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.ARIASOFFIATA Then
                             cmbB3_B18.SelectedIndex = 1
                         End If
                         If gen_da_importare.Dati100.ContributiSeparati Then
@@ -381,7 +381,7 @@ Partial Public Class ctrGEN_Biomassa
                         ' Index 2 is never chosen here. An unlisted fan type keeps the current
                         ' selection.
                         Select Case gen_da_importare.TipoVentilatore
-                            Case Generatore.E_TIPOVENTILATORE.sprovvisto
+                            Case Generatore.E_TIPOVENTILATORE.NESSUN_VENTILATORE
                                 cmbB3_Wbr_min.SelectedIndex = 4
                             Case Generatore.E_TIPOVENTILATORE.a_giri_costanti
                                 cmbB3_Wbr_min.SelectedIndex = 0
@@ -396,9 +396,9 @@ Partial Public Class ctrGEN_Biomassa
                         txtB3_deltatwflmin.Text = Format(gen_da_importare.TMaxScaricoFiumi_Min, "0.00")
 
                         ' Modulation types other than the two listed keep the current selection.
-                        If gen_da_importare.TipoModulazione = Generatore.E_TIPO_MODULAZIONE.acceso_spento Then
+                        If gen_da_importare.TipoModulazione = Generatore.E_TIPO_MODULAZIONE.GAS Then
                             cmbB3_O2_Pm.SelectedIndex = 0
-                        ElseIf gen_da_importare.TipoModulazione = Generatore.E_TIPO_MODULAZIONE.modulante Then
+                        ElseIf gen_da_importare.TipoModulazione = Generatore.E_TIPO_MODULAZIONE.ARIA_GAS Then
                             cmbB3_O2_Pm.SelectedIndex = 1
                         End If
 
@@ -410,28 +410,28 @@ Partial Public Class ctrGEN_Biomassa
                         ' keeps the current index.
                         If gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.metano Then
                             Select Case gen_da_importare.Tipologia
-                                Case Generatore.E_TIPOLOGIA_GEN.tradievlarix
+                                Case Generatore.E_TIPOLOGIA_GEN.TIPOA
                                     cmbB3_B12.SelectedIndex = 0
-                                Case Generatore.E_TIPOLOGIA_GEN.condensazione
+                                Case Generatore.E_TIPOLOGIA_GEN.TIPOC
                                     If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.atmosferico Then
                                         cmbB3_B12.SelectedIndex = 0
-                                    ElseIf gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.soffiata Then
+                                    ElseIf gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.ARIASOFFIATA Then
                                         cmbB3_B12.SelectedIndex = 2
                                     End If
-                                Case Generatore.E_TIPOLOGIA_GEN.bassa_temperatura
+                                Case Generatore.E_TIPOLOGIA_GEN.TIPOB
                                     cmbB3_B12.SelectedIndex = 1
                             End Select
                         ElseIf gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.gasolio Or gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.olio_combustibile Then
                             Select Case gen_da_importare.Tipologia
-                                Case Generatore.E_TIPOLOGIA_GEN.tradievlarix
+                                Case Generatore.E_TIPOLOGIA_GEN.TIPOA
                                     cmbB3_B12.SelectedIndex = 0
-                                Case Generatore.E_TIPOLOGIA_GEN.condensazione
+                                Case Generatore.E_TIPOLOGIA_GEN.TIPOC
                                     If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.atmosferico Then
                                         cmbB3_B12.SelectedIndex = 0
-                                    ElseIf gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.soffiata Then
+                                    ElseIf gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.ARIASOFFIATA Then
                                         cmbB3_B12.SelectedIndex = 3
                                     End If
-                                Case Generatore.E_TIPOLOGIA_GEN.bassa_temperatura
+                                Case Generatore.E_TIPOLOGIA_GEN.TIPOB
                                     cmbB3_B12.SelectedIndex = 3
                             End Select
                         Else
@@ -441,7 +441,7 @@ Partial Public Class ctrGEN_Biomassa
                         txtB3_pchon.Text = Format(gen_da_importare.Dati100.PerditeCaminoON, "0.00")
                         txtB3_PchonMin.Text = Format(gen_da_importare.Dati30.PerditeCaminoON, "0.00")
 
-                        If gen_da_importare.Posizione = Generatore.E_POSIZIONE_GEN.canna_fumaria Then
+                        If gen_da_importare.Posizione = Generatore.E_POSIZIONE_GEN.MURALE Then
                             ' The material match ignores case, and any material other than the
                             ' three named gives the same index as ghisa. A position other than the
                             ' two listed keeps the current index.
@@ -455,7 +455,7 @@ Partial Public Class ctrGEN_Biomassa
                                 Case Else
                                     cmbB3_B13.SelectedIndex = 2
                             End Select
-                        ElseIf gen_da_importare.Posizione = Generatore.E_POSIZIONE_GEN.canna_murata Then
+                        ElseIf gen_da_importare.Posizione = Generatore.E_POSIZIONE_GEN.BASAMENTO Then
                             cmbB3_B13.SelectedIndex = 0
                         End If
                         ' Atmospheric burners select index 5 and blown burners select 3; any other
@@ -463,7 +463,7 @@ Partial Public Class ctrGEN_Biomassa
                         If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.atmosferico Then
                             cmbB3_B17.SelectedIndex = 5
                         Else
-                            If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.soffiata Then
+                            If gen_da_importare.Bruciatore = Generatore.E_BRUCIATORE.ARIASOFFIATA Then
                                 cmbB3_B17.SelectedIndex = 3
                             End If
                         End If
@@ -476,18 +476,18 @@ Partial Public Class ctrGEN_Biomassa
                         ' low-temperature give 0, condensing gives 1, and other types keep the
                         ' current index.
                         Select Case gen_da_importare.Installazione
-                            Case Generatore.E_INSTALLAZIONE_GEN.interno_non_riscaldato
+                            Case Generatore.E_INSTALLAZIONE_GEN.CENTRALE
                                 cmbB3_B15.SelectedIndex = 2
-                            Case Generatore.E_INSTALLAZIONE_GEN.interno_riscaldato
+                            Case Generatore.E_INSTALLAZIONE_GEN.INTERNO
                                 cmbB3_B15.SelectedIndex = 3
                             Case Generatore.E_INSTALLAZIONE_GEN.esterno
                                 Select Case gen_da_importare.Tipologia
-                                    Case Generatore.E_TIPOLOGIA_GEN.tradievlarix, Generatore.E_TIPOLOGIA_GEN.bassa_temperatura
+                                    Case Generatore.E_TIPOLOGIA_GEN.TIPOA, Generatore.E_TIPOLOGIA_GEN.TIPOB
                                         cmbB3_B15.SelectedIndex = 0
-                                    Case Generatore.E_TIPOLOGIA_GEN.condensazione
+                                    Case Generatore.E_TIPOLOGIA_GEN.TIPOC
                                         cmbB3_B15.SelectedIndex = 1
                                 End Select
-                            Case Generatore.E_INSTALLAZIONE_GEN.scoperto_non_riparato
+                            Case Generatore.E_INSTALLAZIONE_GEN.ESTERNO
                                 cmbB3_B15.SelectedIndex = 3
                         End Select
                 End Select

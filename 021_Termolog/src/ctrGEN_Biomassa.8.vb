@@ -151,7 +151,7 @@ Partial Public Class ctrGEN_Biomassa
 
         ' The minimum powers are recomputed for a fuel change only in the PRECISO method. The fuel
         ' coherence check runs for both methods.
-        If (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.PRECISO) Then
+        If (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2) Then
 
 
             Calcola_Fi_cn_min()
@@ -214,7 +214,7 @@ Partial Public Class ctrGEN_Biomassa
             frm.ShowDialog()
             ' The combo is reloaded whatever the dialog result, so any archive change shows up in
             ' the list.
-            Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.PER_GRUPPO_TERMICO)
+            Archivi.clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, Archivi.clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.BIOMASSA)
         End Using
     End Sub
 #End Region

@@ -49,7 +49,7 @@ Partial Public Class ctrGEN_Combustione
         Else
             If Not istanzaGeneratore Is Nothing Then
                 Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
-                    Case METODO_DI_CALCOLO.METODO_DELLA_NORMA_UNI_TS_11300
+                    Case METODO_DI_CALCOLO.Analitico_B2
                         ' The drop-down stretches to 10 px short of the panel's right edge, but
                         ' only when that leaves more than 100 px. Otherwise the previous width
                         ' stays.
@@ -60,9 +60,9 @@ Partial Public Class ctrGEN_Combustione
                         If Me.cmbTipoGeneratore.DropDownWidth > 1000 Then
                             Me.cmbTipoGeneratore.DropDownWidth = 850
                         End If
-                    Case METODO_DI_CALCOLO.METODO_SEMPLIFICATO
+                    Case METODO_DI_CALCOLO.Semplificato
                         Me.cmbTipoGeneratore.DropDownWidth = Me.cmbTipoGeneratore.Width
-                    Case METODO_DI_CALCOLO.METODO_SUPER_SEMPLIFICATO
+                    Case METODO_DI_CALCOLO.Analitico_B3
                         Me.cmbTipoGeneratore.DropDownWidth = Me.cmbTipoGeneratore.Width
                 End Select
             End If
@@ -144,17 +144,17 @@ Partial Public Class ctrGEN_Combustione
 
         Select Case Me.cmbMetodoDiCalcolo.SelectedIndex
             Case 0
-                Me.istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = METODO_DI_CALCOLO.METODO_DELLA_NORMA_UNI_TS_11300
+                Me.istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = METODO_DI_CALCOLO.Analitico_B2
                 ' Prospetto31_ACS is only recomputed for the UNI TS method. It needs heating
                 ' service, no centralized ACS and bool31 set on the owning central plant. If the
                 ' plant lookup raises an error, On Error Resume Next skips the assignment and the
                 ' previous value stays.
-                Prospetto31_ACS = (Not Edificio.CENTRALIZZATO_ACS) And istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento And Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31
+                Prospetto31_ACS = (Not Edificio.CENTRALIZZATO_ACS) And istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H And Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31
             Case 1
-                Me.istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = METODO_DI_CALCOLO.METODO_SEMPLIFICATO
+                Me.istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = METODO_DI_CALCOLO.Semplificato
                 Prospetto31_ACS = False
             Case 2
-                Me.istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = METODO_DI_CALCOLO.METODO_SUPER_SEMPLIFICATO
+                Me.istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = METODO_DI_CALCOLO.Analitico_B3
                 Prospetto31_ACS = False
         End Select
 
@@ -169,7 +169,7 @@ Partial Public Class ctrGEN_Combustione
 
         ' bool31 is stored on the central plant found by GUID_appartenenza, not on this generator.
         Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31 = chk31.Checked
-        If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
+        If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
             Prospetto31_ACS = False
             If Not Edificio.CENTRALIZZATO_ACS And Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31 Then
                 Prospetto31_ACS = True

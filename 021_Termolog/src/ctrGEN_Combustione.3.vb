@@ -350,7 +350,7 @@ Partial Public Class ctrGEN_Combustione
 
         ' The option can only be shown for this service, and only when domestic hot water is not
         ' centralized for the building.
-        If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.PDC_GEN_CENTR_TERMICA Then
+        If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
             chk31.Visible = Not Edificio.CENTRALIZZATO_ACS
             tip31.Visible = Not Edificio.CENTRALIZZATO_ACS
 

@@ -81,9 +81,9 @@ Partial Class ctrGEN_Combustione
         Me.txtB2_EtaS.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtB2_EtaS, "txtB2_EtaS")
         Me.txtB2_EtaS.Name = "txtB2_EtaS"
-        Me.txtB2_EtaS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.ConSeparatoreMigliaia
-        Me.txtB2_EtaS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.SiArrotondamento
-        Me.txtB2_EtaS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoNumerico
+        Me.txtB2_EtaS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtB2_EtaS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtB2_EtaS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtB2_EtaS.ValoreMaxValidazione = 0.0R
         Me.txtB2_EtaS.ValoreMinValidazione = 0.0R
         '

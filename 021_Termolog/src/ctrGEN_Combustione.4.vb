@@ -189,12 +189,12 @@ Partial Public Class ctrGEN_Combustione
         ' RISC and CH always show supply and return temperatures, CH_RISC only with method 0, and
         ' ACS leaves the flag False.
         Select Case istanzaGeneratore.Servizio
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC, _
-                Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CH
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, _
+                Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 isCh = True
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CH_RISC
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 isCh = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = 0)
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
         End Select
 
@@ -205,12 +205,12 @@ Partial Public Class ctrGEN_Combustione
             ' Hot-water temperature is shown for CH and CH_RISC only when the method is not 0;
             ' Prospetto31, RISC and ACS leave it False.
             Select Case istanzaGeneratore.Servizio
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     isCH_ACS = False
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CH_RISC, _
-                    Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CH
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, _
+                    Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     isCH_ACS = (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> 0)
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
             End Select
         End If
 

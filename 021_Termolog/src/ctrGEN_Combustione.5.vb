@@ -29,7 +29,7 @@ Partial Public Class ctrGEN_Combustione
       ' is not InCondensazione. In every other case they are ignored, even if they hold values.
       If FrameTMandata_Ritorno.Visible Then
         'temperature di mandata e ritorno di progetto
-        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.InCondensazione Then
+        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato Then
           ' The empty check comes before the numeric checks, so a blank field gets the "insert"
           ' message rather than the below-18 message.
           If txtTMandataProgetto.Text = "" Then
@@ -125,7 +125,7 @@ Partial Public Class ctrGEN_Combustione
         ' the True result.
         Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
 
-          Case Archivi.clProgetto.METODO_DI_CALCOLO.InCondensazione
+          Case Archivi.clProgetto.METODO_DI_CALCOLO.Semplificato
             'generatore con semplificazione del metodo di calcolo
             If CDbl(txtFi_gn_Pn_Semp.TextBox.Value) <= 0 Then
               MsgBox(My.Resources.Il_valore_della_potenza_utile_, MsgBoxStyle.Information, "TERMOLOG")
@@ -192,7 +192,7 @@ Partial Public Class ctrGEN_Combustione
               End If
             End If
 
-          Case Archivi.clProgetto.METODO_DI_CALCOLO.Nominale_Intermedia_Minima
+          Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B2
             'generatore con funzionamento a due stadi (Pn, Pint)
 
             'potenza utile nominale
@@ -358,7 +358,7 @@ Partial Public Class ctrGEN_Combustione
 
           ' This case handles the Condsensazione_2020 method. Powers and losses must be strictly
           ' positive.
-          Case Archivi.clProgetto.METODO_DI_CALCOLO.Condsensazione_2020
+          Case Archivi.clProgetto.METODO_DI_CALCOLO.Analitico_B3
             'generatore a condensazione (B2, B3)
 
             'potenza utile al focolare nominale

@@ -169,7 +169,7 @@ Partial Public Class ctrGEN_Combustione
         ' With chk31 ticked on a combined domestic hot water and heating generator, the simplified
         ' method is forced whatever the combo shows. Locked is not written on this path and keeps
         ' its earlier value.
-        If chk31.Checked AndAlso istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_riscaldamento Then
+        If chk31.Checked AndAlso istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
             istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Semplificato
         Else
             ' Only indexes 0 to 2 are mapped. Any other index, such as -1 with nothing selected,
@@ -179,10 +179,10 @@ Partial Public Class ctrGEN_Combustione
                     istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Semplificato
                     istanzaGeneratore.Locked = lockPn_Semp.Locked
                 Case 1
-                    istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Analitico
+                    istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Analitico_B2
                     istanzaGeneratore.Locked = lockPn.Locked
                 Case 2
-                    istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Sprint
+                    istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Analitico_B3
                     istanzaGeneratore.Locked = lockB3_ficn.Locked
             End Select
         End If
@@ -191,8 +191,8 @@ Partial Public Class ctrGEN_Combustione
         ' actually saved, not from the combo alone.
         Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
             Case clProgetto.METODO_DI_CALCOLO.Semplificato : istanzaGeneratore.etaS = txtEtaS_Semp.Value
-            Case clProgetto.METODO_DI_CALCOLO.Analitico : istanzaGeneratore.etaS = txtB2_EtaS.Value
-            Case clProgetto.METODO_DI_CALCOLO.Sprint : istanzaGeneratore.etaS = txtB3_EtaS.Value
+            Case clProgetto.METODO_DI_CALCOLO.Analitico_B2 : istanzaGeneratore.etaS = txtB2_EtaS.Value
+            Case clProgetto.METODO_DI_CALCOLO.Analitico_B3 : istanzaGeneratore.etaS = txtB3_EtaS.Value
         End Select
 
 

@@ -29,9 +29,9 @@ Partial Public Class ctrGEN_Combustione
         Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
             Case clProgetto.METODO_DI_CALCOLO.SEMPLIFICATO
                 cmbMetodoDiCalcolo.SelectedIndex = 0
-            Case clProgetto.METODO_DI_CALCOLO.COMPLETO_ANALITICO
+            Case clProgetto.METODO_DI_CALCOLO.Analitico_B2
                 cmbMetodoDiCalcolo.SelectedIndex = 1
-            Case clProgetto.METODO_DI_CALCOLO.COMPLETO_DINAMICO
+            Case clProgetto.METODO_DI_CALCOLO.Analitico_B3
                 cmbMetodoDiCalcolo.SelectedIndex = 2
         End Select
         txtNomeGen.Text = CType(istanzaGeneratore, clGeneratoreBase_XML).NomeGeneratore
@@ -47,7 +47,7 @@ Partial Public Class ctrGEN_Combustione
 
         ' Under the dynamic method, index 5 gets no fuel list (see
         ' CombustibiliRispettoTipoGeneratore), so the saved fuel text is not written there.
-        If Not (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.COMPLETO_DINAMICO And cmbTipoGeneratore.SelectedIndex = 5) Then
+        If Not (istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Analitico_B3 And cmbTipoGeneratore.SelectedIndex = 5) Then
             cmbTipoCombustibile.Text = CType(istanzaGeneratore, clGeneratoreBase_XML).Combustibile
         End If
         chkModulante.Checked = istanzaGeneratore.boolGeneratoreModulante
@@ -218,17 +218,17 @@ Partial Public Class ctrGEN_Combustione
 
         ' The hot-water table mode always offers the GASAL set, whatever the method or type.
         If Prospetto31_ACS Then
-            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.GASAL)
+            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COMBUSTIBILE_FOSSILE)
         Else
             Select Case istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione
-                Case clProgetto.METODO_DI_CALCOLO.SEMPLIFICATO, clProgetto.METODO_DI_CALCOLO.COMPLETO_ANALITICO
-                    CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.GASAL)
-                Case clProgetto.METODO_DI_CALCOLO.COMPLETO_DINAMICO
+                Case clProgetto.METODO_DI_CALCOLO.SEMPLIFICATO, clProgetto.METODO_DI_CALCOLO.Analitico_B2
+                    CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COMBUSTIBILE_FOSSILE)
+                Case clProgetto.METODO_DI_CALCOLO.Analitico_B3
                     Select Case cmbTipoGeneratore.SelectedIndex
                         Case 0, 1, 2, 3
-                            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.GASAL)
+                            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COMBUSTIBILE_FOSSILE)
                         Case 4
-                            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.GASAL)
+                            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COMBUSTIBILE_FOSSILE)
                         ' Index 5 loads nothing, so the combo keeps whichever list was loaded
                         ' before.
                         Case 5
@@ -237,7 +237,7 @@ Partial Public Class ctrGEN_Combustione
                         Case 6
                             CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.BIOMASSA)
                         Case 7
-                            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.GPL)
+                            CaricaCombustibiliNellaCombo(clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COMBUSTIBILE_FOSSILE)
                     End Select
             End Select
         End If

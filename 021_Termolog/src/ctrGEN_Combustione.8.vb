@@ -118,7 +118,7 @@ Partial Public Class ctrGEN_Combustione
                     ' Air-fluid generators map to types 4 to 6: 6 for Caldaia, 4 for condensing,
                     ' and 5 for any other operation.
                     If genSel.Fluido = Archivi.Elementi.Generatore.E_FLUIDO.Aria Then
-                        If genSel.Tipo = Archivi.Elementi.Generatore.E_TIPO_STD_COND.Caldaia Then
+                        If genSel.Tipo = Archivi.Elementi.Generatore.E_TIPO_STD_COND.STANDARD Then
                             Me.cmbTipoGeneratore.SelectedIndex = 6
                         Else
                             Select Case genSel.Funzionamento
@@ -135,7 +135,7 @@ Partial Public Class ctrGEN_Combustione
                             Case Archivi.Elementi.Generatore.E_CLASSIFICAZIONE_GEN.GenCombustione
                                 ' This branch and the one for GenMistoFotovoltaico set the same
                                 ' types. They differ only in chkGenUnaStella.
-                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.Nessuno Then
+                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.ATMOSFERICO Then
                                     Me.cmbTipoGeneratore.SelectedIndex = 0
                                     Me.cmbSempAtmoAriaSoff.SelectedIndex = 0
                                 Else
@@ -144,7 +144,7 @@ Partial Public Class ctrGEN_Combustione
                                 End If
                                 chkGenUnaStella.Checked = True
                             Case Archivi.Elementi.Generatore.E_CLASSIFICAZIONE_GEN.GenMistoFotovoltaico
-                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.Nessuno Then
+                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.ATMOSFERICO Then
                                     Me.cmbTipoGeneratore.SelectedIndex = 0
                                     Me.cmbSempAtmoAriaSoff.SelectedIndex = 0
                                 Else
@@ -200,7 +200,7 @@ Partial Public Class ctrGEN_Combustione
                     ' Esteno gives index 1; every other installation, including unset ones, gives
                     ' 0.
                     Select Case genSel.Installazione
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Esteno
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.ESTERNO
                             Me.cmbF2.SelectedIndex = 1
                         Case Else
                             Me.cmbF2.SelectedIndex = 0
@@ -235,8 +235,8 @@ Partial Public Class ctrGEN_Combustione
                 Case 1
                     ' Types other than Caldaia and Stagno leave cmbTipoGeneratore unchanged. For a
                     ' Caldaia, any fuel other than GAS gives index 3.
-                    If genSel.Tipo = Archivi.Elementi.Generatore.E_TIPO_STD_COND.Caldaia Then
-                        If genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS Then
+                    If genSel.Tipo = Archivi.Elementi.Generatore.E_TIPO_STD_COND.STANDARD Then
+                        If genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.METANO Then
                             Me.cmbTipoGeneratore.SelectedIndex = 2
                         Else
                             Me.cmbTipoGeneratore.SelectedIndex = 3
@@ -289,13 +289,13 @@ Partial Public Class ctrGEN_Combustione
                     ' Concentrico and Vicinale both map to 0. Unlisted installations keep the
                     ' current selection.
                     Select Case genSel.Installazione
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Esteno
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.ESTERNO
                             Me.cmbUbicazioneGeneratore.SelectedIndex = 2
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Concentrico
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.INTERNO
                             Me.cmbUbicazioneGeneratore.SelectedIndex = 0
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Nonconcentrica
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.CENTRALE
                             Me.cmbUbicazioneGeneratore.SelectedIndex = 1
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Vicinale
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.INTERNO
                             Me.cmbUbicazioneGeneratore.SelectedIndex = 0
                     End Select
                     ' Standby losses and auxiliary power come from the zero-load data set.
@@ -305,7 +305,7 @@ Partial Public Class ctrGEN_Combustione
                 Case 2
                     ' Operation types other than condensing and Statico leave cmbTipoGeneratore
                     ' unchanged.
-                    If genSel.Tipo = Archivi.Elementi.Generatore.E_TIPO_STD_COND.Caldaia Then
+                    If genSel.Tipo = Archivi.Elementi.Generatore.E_TIPO_STD_COND.STANDARD Then
                         Select Case genSel.Funzionamento
                             Case Archivi.Elementi.Generatore.E_FUNZIONAMENTO.aCondensazione
                                 Me.cmbTipoGeneratore.SelectedIndex = 2
@@ -352,7 +352,7 @@ Partial Public Class ctrGEN_Combustione
 
                     ' Burner types other than Nessuno and AriaSoffiata leave this selection
                     ' unchanged. The same holds for cmbB3_B17 below.
-                    If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.Nessuno Then
+                    If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.ATMOSFERICO Then
                         Me.cmbB3_B18.SelectedIndex = 0
                     ElseIf genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.AriaSoffiata Then
                         Me.cmbB3_B18.SelectedIndex = 1
@@ -388,39 +388,39 @@ Partial Public Class ctrGEN_Combustione
                     Me.txtB3_o2fldry.Value = genSel.CO2gas_Nom
                     Me.txtB3_deltatwflmin.Value = genSel.TMaxScaricoFiumi_Min
                     ' Modulation types other than Modulante and OnOff keep the current selection.
-                    If genSel.TipoModulazione = Archivi.Elementi.Generatore.E_TIPO_MODULAZIONE.Modulante Then
+                    If genSel.TipoModulazione = Archivi.Elementi.Generatore.E_TIPO_MODULAZIONE.ARIA_GAS Then
                         Me.cmbB3_O2_Pm.SelectedIndex = 0
-                    ElseIf genSel.TipoModulazione = Archivi.Elementi.Generatore.E_TIPO_MODULAZIONE.OnOff Then
+                    ElseIf genSel.TipoModulazione = Archivi.Elementi.Generatore.E_TIPO_MODULAZIONE.GAS Then
                         Me.cmbB3_O2_Pm.SelectedIndex = 1
                     End If
                     Me.txtB3_o2fldrymin.Value = genSel.CO2gas_Min
                     ' GAS and liquid fuels differ only for Tecnologie with AriaSoffiata (2 against
                     ' 3) and for PdC (1 against 3). Every other fuel gives 0.
-                    If genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS Then
+                    If genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.METANO Then
                         Select Case genSel.Tipologia
-                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.Stagno
+                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOC
                                 Me.cmbB3_B12.SelectedIndex = 0
-                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.Tecnologie
-                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.Nessuno Then
+                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOB
+                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.ATMOSFERICO Then
                                     Me.cmbB3_B12.SelectedIndex = 0
                                 ElseIf genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.AriaSoffiata Then
                                     Me.cmbB3_B12.SelectedIndex = 2
                                 End If
-                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.PdC
+                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOA
                                 Me.cmbB3_B12.SelectedIndex = 1
                         End Select
 
-                    ElseIf genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.Liquido Or genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.CombustibileFossile Then
+                    ElseIf genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GASOLIO Or genSel.Combustibile = Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE Then
                         Select Case genSel.Tipologia
-                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.Stagno
+                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOC
                                 Me.cmbB3_B12.SelectedIndex = 0
-                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.Tecnologie
-                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.Nessuno Then
+                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOB
+                                If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.ATMOSFERICO Then
                                     Me.cmbB3_B12.SelectedIndex = 0
                                 ElseIf genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.AriaSoffiata Then
                                     Me.cmbB3_B12.SelectedIndex = 3
                                 End If
-                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.PdC
+                            Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOA
                                 Me.cmbB3_B12.SelectedIndex = 3
                         End Select
                     Else
@@ -428,7 +428,7 @@ Partial Public Class ctrGEN_Combustione
                     End If
                     Me.txtB3_pchon.Value = genSel.Dati100.PerditeCaminoON
                     Me.txtB3_PchonMin.Value = genSel.Dati30.PerditeCaminoON
-                    If genSel.Posizione = Archivi.Elementi.Generatore.E_POSIZIONE_GEN.IntLocale Then
+                    If genSel.Posizione = Archivi.Elementi.Generatore.E_POSIZIONE_GEN.MURALE Then
                         ' The material is compared in lower case. Ghisa and any unlisted material
                         ' both give 2.
                         Select Case (genSel.Materiale.ToLower)
@@ -441,10 +441,10 @@ Partial Public Class ctrGEN_Combustione
                             Case Else
                                 Me.cmbB3_B13.SelectedIndex = 2
                         End Select
-                    ElseIf genSel.Posizione = Archivi.Elementi.Generatore.E_POSIZIONE_GEN.Ambiente Then
+                    ElseIf genSel.Posizione = Archivi.Elementi.Generatore.E_POSIZIONE_GEN.BASAMENTO Then
                         Me.cmbB3_B13.SelectedIndex = 0
                     End If
-                    If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.Nessuno Then
+                    If genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.ATMOSFERICO Then
                         Me.cmbB3_B17.SelectedIndex = 5
                     ElseIf genSel.Bruciatore = Archivi.Elementi.Generatore.E_BRUCIATORE.AriaSoffiata Then
                         Me.cmbB3_B17.SelectedIndex = 3
@@ -456,18 +456,18 @@ Partial Public Class ctrGEN_Combustione
                     ' For Esteno the index depends on the typology. Concentrico and Vicinale both
                     ' give 3.
                     Select Case genSel.Installazione
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Nonconcentrica
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.CENTRALE
                             Me.cmbB3_B15.SelectedIndex = 2
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Concentrico
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.INTERNO
                             Me.cmbB3_B15.SelectedIndex = 3
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Esteno
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.ESTERNO
                             Select Case genSel.Tipologia
-                                Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.Stagno, Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.PdC
+                                Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOC, Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOA
                                     Me.cmbB3_B15.SelectedIndex = 0
-                                Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.Tecnologie
+                                Case Archivi.Elementi.Generatore.E_TIPOLOGIA_GEN.TIPOB
                                     Me.cmbB3_B15.SelectedIndex = 1
                             End Select
-                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.Vicinale
+                        Case Archivi.Elementi.Generatore.E_INSTALLAZIONE_GEN.INTERNO
                             Me.cmbB3_B15.SelectedIndex = 3
                     End Select
 
@@ -475,13 +475,13 @@ Partial Public Class ctrGEN_Combustione
             ' The fuel is selected by display text, so each string must match the item text in
             ' cmbTipoCombustibile. Unlisted fuels keep the current text.
             Select Case genSel.Combustibile
-                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS
+                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.METANO
                     Me.cmbTipoCombustibile.Text = "Metano"
-                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.Liquido
+                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GASOLIO
                     Me.cmbTipoCombustibile.Text = "Gasolio"
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GPL
                     Me.cmbTipoCombustibile.Text = "GPL"
-                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.CombustibileFossile
+                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE
                     Me.cmbTipoCombustibile.Text = "Olio combustibile"
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.Etano
                     Me.cmbTipoCombustibile.Text = "Etano"
@@ -491,7 +491,7 @@ Partial Public Class ctrGEN_Combustione
                     Me.cmbTipoCombustibile.Text = "Butano"
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.Pellet
                     Me.cmbTipoCombustibile.Text = "Biomasse-Pellet"
-                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.EnergiaElettrica
+                Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.ENERGIA_ELETTRICA
                     Me.cmbTipoCombustibile.Text = "Energia elettrica"
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.Teleriscaldamento
                     Me.cmbTipoCombustibile.Text = "Combustibile per Teleriscaldamento"

@@ -63,9 +63,9 @@ Partial Public Class ctrGEN_Combustione
         ' Three paths: UNI_TS_11300_1 sets correction factors and test temperatures, any other
         ' method except ES_11300_1 goes through PreparaPerTipologia_B3, and ES_11300_1 drives the
         ' simplified panels in the Else branch.
-        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> clProgetto.METODO_DI_CALCOLO.ES_11300_1 Then
+        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione <> clProgetto.METODO_DI_CALCOLO.Semplificato Then
 
-            If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_1 Then
+            If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Analitico_B2 Then
 
                 Select Case cmbTipoGeneratore.SelectedIndex
                     Case 0, 1
@@ -984,7 +984,7 @@ Partial Public Class ctrGEN_Combustione
         On Error Resume Next
 
         If progettoCorrente Is Nothing Then Exit Sub
-        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.ES_11300_1 Then
+        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Semplificato Then
             ' Only the ES_11300_1 method picks the F4 option from the mean test temperature;
             ' exactly 65 selects index 1.
             If CDbl(lblTMediaProva.Text) > 65 Then
@@ -1130,7 +1130,7 @@ Partial Public Class ctrGEN_Combustione
         On Error Resume Next
         ' Only the B3 method recomputes the minimum powers when the fuel changes, since the 50
         ' %/30 % share depends on the fuel name.
-        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.B3 Then
+        If istanzaGeneratore.MetodoCalcolo_GeneratoreDiRelazione = clProgetto.METODO_DI_CALCOLO.Analitico_B3 Then
             Calcola_Fi_cn_min()
             Calcola_Fi_cn_minW()
         End If

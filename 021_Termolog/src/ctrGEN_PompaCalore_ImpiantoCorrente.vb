@@ -159,8 +159,8 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         ' The air-flow panel appears only for an ACS-only service with an air or heat-recovery
         ' source.
         PanelPortataAriaTrattata.Visible = False
-        If istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
-            PanelPortataAriaTrattata.Visible = (istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Aria OrElse istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.RECUPERO_CALORE)
+        If istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
+            PanelPortataAriaTrattata.Visible = (istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Aria OrElse istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaInternaIndipClima)
         End If
 
 
@@ -173,7 +173,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         If tmpCentrale IsNot Nothing Then
             If PEdificio.SistemiImpiantistici_H.Find(tmpCentrale.GUID_SI_H) IsNot Nothing Then
                 tipoCentrale = PEdificio.SistemiImpiantistici_H.Find(tmpCentrale.GUID_SI_H).Tipologia
-                boolInputEditabili = Not tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RISC_DA_CALCOLARE
+                boolInputEditabili = Not tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
         End If
         tmpCentrale = Nothing
@@ -207,8 +207,8 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         CtrPompaDiCalore1.Mostra()
 
         ' Tag keeps the service condition alone, without the endothermic checkbox.
-        CtrPompaDiCalore1.txtPercentualeRecuperabile.Enabled = (istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS) And CtrPompaDiCalore1.chkEndotermico.Checked
-        CtrPompaDiCalore1.txtPercentualeRecuperabile.Tag = (istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS)
+        CtrPompaDiCalore1.txtPercentualeRecuperabile.Enabled = (istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) And CtrPompaDiCalore1.chkEndotermico.Checked
+        CtrPompaDiCalore1.txtPercentualeRecuperabile.Tag = (istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW)
 
         ' Mostra branches on txtTMandataProgetto.Enabled, so it has to run after the editable
         ' state is applied above.
@@ -322,7 +322,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         If Not istanzaGeneratore.Serve_H Then
             Exit Sub
         End If
-        If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua Then
+        If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.x_acqua Then
             If CtrPompaDiCalore1.TipoPozzoCaldo = clPompaDiCalore.ETipoPozzoCaldo.AccumuloNecessario Then
                 txtTPozzoCaldo_Riscaldamento.Enabled = True
                 If blnEscludiColore Then
@@ -337,7 +337,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
                 txtTPozzoCaldo_Riscaldamento.Text = "calcolato"
             End If
         Else
-            txtTPozzoCaldo_Riscaldamento.Enabled = Not (tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RISC_DA_CALCOLARE)
+            txtTPozzoCaldo_Riscaldamento.Enabled = Not (tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
             If blnEscludiColore Then
                 txtTPozzoCaldo_Riscaldamento.TextBox.Value = 20
             End If
@@ -365,7 +365,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         istanzaGeneratore.TPozzoCaldo_RISC = txtTPozzoCaldo_Riscaldamento.TextBox.Value
         If Not IsNothing(istanzaGeneratoreRev) Then
             ' The reversible instance is always saved with the cooling service.
-            istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
             istanzaGeneratoreRev.RAFF_Tint = txtTint.TextBox.Value
             istanzaGeneratoreRev.RAFF_Test = txtTest.TextBox.Value
             istanzaGeneratoreRev.RAFF_bool_Test_Fissa = chkTEsternaFissa.Checked
@@ -558,11 +558,11 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         Dim intFluidoPrimario As Integer = -1
         ' tipoCentrale comes from Init. Outside RISC_IDRONICO, glycol water is offered only for a
         ' non-UTA plant; otherwise the value stays -1.
-        If tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RISC_IDRONICO Then
+        If tipoCentrale = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico Then
             intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
         Else
             If Not tmpCentrale.boolUTA Then
-                intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA_GLICOLATA
+                intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
             End If
         End If
 
@@ -603,11 +603,11 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
 
         'L'initialisation avec un fluide glycolé peut se produire uniquement lorsque l'eau glycolée est autorisée dans la centrale.
         Dim intFluidoPrimario As Integer = -1
-        If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua Then
+        If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.x_acqua Then
             intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
         Else
             If Not tmpCentrale.boolUTA Then
-                intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA_GLICOLATA
+                intFluidoPrimario = Archivi.Elementi.Generatore.E_FLUIDO.ACQUA
             End If
         End If
 
@@ -660,7 +660,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
             Return False
         End If
 
-        Dim tmppdc As New Archivi.clPompaDiCalore(PFolderTemp, "", Archivi.clPompaDiCalore.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+        Dim tmppdc As New Archivi.clPompaDiCalore(PFolderTemp, "", Archivi.clPompaDiCalore.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
         tmppdc.FromXMLNew(tmpGeneratore.PompaCalore)
 
         ' The check runs on a separate temporary instance, so the current generator is untouched
@@ -784,16 +784,16 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         tmpGeneratore.Nome = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtModello.Text
         tmpGeneratore.Descrizione = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtDescrizione.Text
 
-        tmpGeneratore.Pompa_PozzoCaldo = CInt(IIf(CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.NO, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.SI))
+        tmpGeneratore.Pompa_PozzoCaldo = CInt(IIf(CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.x_acqua, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.ACQUA, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.ARIA))
         tmpGeneratore.Pompa_Pozzofreddo = CtrPompaDiCalore1.Sorgente
 
         tmpGeneratore.SistemaGenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
 
         ' Index 0 maps to ADSORSIONE; every other index maps to ELETTRICA.
         If CtrPompaDiCalore1.cmbFunzionamentoPompa.SelectedIndex = 0 Then
-            tmpGeneratore.PompaCalore_Tipo = Archivi.Elementi.Generatore.E_TIPO_POMPA_CALORE.ADSORSIONE
+            tmpGeneratore.PompaCalore_Tipo = Archivi.Elementi.Generatore.E_TIPO_POMPA_CALORE.ASSORBIMENTO
         Else
-            tmpGeneratore.PompaCalore_Tipo = Archivi.Elementi.Generatore.E_TIPO_POMPA_CALORE.ELETTRICA
+            tmpGeneratore.PompaCalore_Tipo = Archivi.Elementi.Generatore.E_TIPO_POMPA_CALORE.COMPRESSIONE
         End If
         ' The fuel is matched by substring in the combo text. Anything else, including empty text,
         ' becomes GPL.
@@ -809,16 +809,16 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         ' Utilizzo is set only for these two services; any other service leaves the value of a new
         ' Generatore.
         Select Case istanzaGeneratore.Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 If Not IsNothing(istanzaGeneratoreRev) Then
                     tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO
                 Else
                     tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO
                 End If
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 If Not IsNothing(istanzaGeneratoreRev) Then
-                    tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS_RAFFRESCAMENTO
+                    tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS
                 Else
                     tmpGeneratore.Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS
                 End If
@@ -881,7 +881,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         ' A positive id means the record was written; the archive editor then opens on it.
         Dim id As Integer = tmpGeneratore.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db(), 0, False, False)
         If id > 0 Then
-            Using frm As New ArchiviUI.frmArchivio_PompaDiCalore(PFolderTemp, id, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO, True, clPompaDiCalore.E_FonteEnergia.Nessuna)
+            Using frm As New ArchiviUI.frmArchivio_PompaDiCalore(PFolderTemp, id, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, True, clPompaDiCalore.E_FonteEnergia.AriaEsterna)
                 frm.ShowDialog()
             End Using
         End If

@@ -152,7 +152,7 @@ Public Class ctrGEN_PompaRaffrescamento
         If Not controlliCampi() Then Return esito
 
         ' Every save forces the service to heat pump.
-        istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.POMPA_CALORE
+        istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
         istanzaGeneratore.RAFF_Tint = CDbl(Me.txtTint.TextBox.Value)
         istanzaGeneratore.RAFF_Test = CDbl(Me.txtTest.TextBox.Value)
@@ -275,7 +275,7 @@ Public Class ctrGEN_PompaRaffrescamento
         ' Fluid code: 1 for chilled water, 0 when the owning plant has no UTA, otherwise -1.
         tipoFluido = -1
 
-        If (Me.CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.ACQUA_REFRIGERATA) Then
+        If (Me.CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.x_acqua) Then
             tipoFluido = 1
         ElseIf Not centrale.boolUTA Then
             tipoFluido = 0

@@ -23,7 +23,7 @@ Partial Public Class ctrGestioneGeneratori
         Select Case ServizioCentrale
             ' The check applies only to the two combined services, the same two that show the
             ' service column in VedoServizio; any other service passes straight to True.
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_CON_HEADER, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_SEPARATO_HEADER
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 ' With no service combos built, the plant is accepted.
                 If Not pComboServizio Is Nothing Then
                     If pComboServizio.Count > 0 Then
@@ -52,12 +52,12 @@ Partial Public Class ctrGestioneGeneratori
         Dim newCentrale As cl_CentraleTermica = CType(pCentrale.Clone, cl_CentraleTermica)
         'se la centrale corrente serve H e W la imposto RISC+ACS
         If pCentrale.Serve_H And pCentrale.Serve_W Then
-            pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_CON_HEADER
+            pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
         Else
-            pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+            pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
         End If
         'Decido con che servizio quella ibrida
-        newCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_SENZA_HEADER
+        newCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
         ' The new GUID must be set before the cross-link below, otherwise both plants would point
         ' at the same GUID.
         newCentrale.GUID = System.Guid.NewGuid.ToString
@@ -146,12 +146,12 @@ Partial Public Class ctrGestioneGeneratori
             If cmbPrioritàCT.SelectedIndex = -1 Then cmbPrioritàCT.SelectedIndex = 0
             If iNumeroGeneratoriVisualizzati > 1 Then
                 If cmbPrioritàCT.SelectedIndex = 0 Then
-                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_PIU_GENERATORI_BASE_CON_PRIORITA
+                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_CONPRIORITA
                 Else
-                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_PIU_GENERATORI_BASE_SENZA_PRIORITA
+                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_SENZAPRIORITA
                 End If
             Else
-                pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.SINGOLO_GENERATORE
+                pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.SINGOLO
                 ' While loading, the stored selection is kept. Otherwise a single generator resets
                 ' the combo to "with priority".
                 If Not pStoCaricando Then cmbPrioritàCT.SelectedIndex = 0
@@ -163,12 +163,12 @@ Partial Public Class ctrGestioneGeneratori
             If cmbPriorità.SelectedIndex = -1 Then cmbPriorità.SelectedIndex = 0
             If iNumeroGeneratoriVisualizzati > 1 Then
                 If cmbPriorità.SelectedIndex = 0 Then
-                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_PIU_GENERATORI_BASE_CON_PRIORITA
+                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_CONPRIORITA
                 Else
-                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_PIU_GENERATORI_BASE_SENZA_PRIORITA
+                    pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_SENZAPRIORITA
                 End If
             Else
-                pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.SINGOLO_GENERATORE
+                pTipologiaGenerazione = clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.SINGOLO
                 If Not pStoCaricando Then cmbPriorità.SelectedIndex = 0
             End If
 
@@ -222,11 +222,11 @@ Partial Public Class ctrGestioneGeneratori
         ' False.
         If numeroGeneratori() = 0 Then Return False
         Select Case pTipologiaGenerazione
-            Case clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.SINGOLO_GENERATORE
+            Case clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.SINGOLO
                 VedoFunzionamento = False
-            Case clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_PIU_GENERATORI_BASE_SENZA_PRIORITA
+            Case clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_SENZAPRIORITA
                 VedoFunzionamento = False
-            Case clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_PIU_GENERATORI_BASE_CON_PRIORITA
+            Case clGeneratoreBase_XML.E_TIPOLOGIA_GENERAZIONE.MULTI_CONPRIORITA
                 VedoFunzionamento = True
         End Select
     End Function
@@ -239,9 +239,9 @@ Partial Public Class ctrGestioneGeneratori
         cmbS.Tag = id
         ' The item order is fixed: 0 heating, 1 DHW, 2 heating plus DHW.
         ' ControllaGeneratoriCentraleCombinata tests index 2.
-        cmbS.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO))
-        cmbS.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS))
-        cmbS.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_CON_HEADER))
+        cmbS.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H))
+        cmbS.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W))
+        cmbS.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW))
 
         ' A reversible heat pump gets no service combo, and the cell hosts nothing.
         If PDCReversibile = True Then
@@ -249,11 +249,11 @@ Partial Public Class ctrGestioneGeneratori
         End If
 
         Select Case servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 cmbS.SelectedIndex = 0
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 cmbS.SelectedIndex = 1
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_CON_HEADER
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 cmbS.SelectedIndex = 2
             ' For any other service no combo is returned, and it is not added to pComboServizio.
             Case Else
@@ -272,9 +272,9 @@ Partial Public Class ctrGestioneGeneratori
         On Error Resume Next
         ' The service column is shown only for combined plants.
         Select Case ServizioCentrale
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_SEPARATO_HEADER
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Return True
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_CON_HEADER
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 Return True
             Case Else
                 Return False

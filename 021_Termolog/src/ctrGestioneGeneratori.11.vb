@@ -36,7 +36,7 @@ Partial Public Class ctrGestioneGeneratori
             Dim CentraleCCC As cl_CentraleTermica
             ' Whichever half is open, CentraleHHH ends as the heating side and CentraleCCC as the
             ' cooling side.
-            If Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO Then
+            If Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                 CentraleCCC = Centrale
                 CentraleHHH = pEdificio.CentraliTermiche.Find(Centrale.GuidIbrida)
             Else
@@ -53,7 +53,7 @@ Partial Public Class ctrGestioneGeneratori
                     Dim Centrale2 As cl_CentraleTermica = pCentrale.Clone
                     Centrale2.GUID = Guid.NewGuid.ToString
                     Centrale2.GuidIbrida = pCentrale.GUID
-                    Centrale2.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                    Centrale2.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     pCentrale.GuidIbrida = Centrale2.GUID
                     CentraleCCC = Centrale2
                 End If
@@ -66,12 +66,12 @@ Partial Public Class ctrGestioneGeneratori
             ' Insertion is refused if either side already has generators and its heating or
             ' cooling system is of type MULTI.
             If CentraleHHH.generatori_DB.Count > 0 Then
-                If CentraleHHH.Tipologia_SI_H(pEdificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.MULTI Then
+                If CentraleHHH.Tipologia_SI_H(pEdificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto Then
                     boolBloccaInserimento = True
                 End If
             End If
             If CentraleCCC.generatori_DB.Count > 0 Then
-                If CentraleCCC.Tipologia_SI_C(pEdificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.MULTI Then
+                If CentraleCCC.Tipologia_SI_C(pEdificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto Then
                     boolBloccaInserimento = True
                 End If
             End If
@@ -118,7 +118,7 @@ Partial Public Class ctrGestioneGeneratori
                         CType(Generatore_XML, clPompaDiCalore).TemperaturaMediaProva = 45
                         CType(Generatore_XML, clPompaDiCalore).TPozzoCaldo_RISC = 45
                         CType(Generatore_XML, clPompaDiCalore).TPozzoCaldo_ACS = 55
-                        CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.IdronicoAcquaGlicole
+                        CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua
                     Else
                         CType(Generatore_XML, clPompaDiCalore).TemperaturaMandataProgetto = 20
                         CType(Generatore_XML, clPompaDiCalore).TemperaturaRitornoProgetto = 19
@@ -126,7 +126,7 @@ Partial Public Class ctrGestioneGeneratori
                         CType(Generatore_XML, clPompaDiCalore).TPozzoCaldo_RISC = 20
                         If CentraleHHH.boolUTA = False Then
 
-                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.ARIAARIA
+                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_aria
                         End If
                     End If
                     ' The mean test temperature is always recomputed from supply and return,
@@ -184,16 +184,16 @@ Partial Public Class ctrGestioneGeneratori
                     Generatore_XML.AnnoInstallazione = frmI.Anno
                     Generatore_XML.AnnoCostruzione = frmI.Anno
                     Generatore_XML.AnnoManutenzione = frmI.Anno
-                    Generatore_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                    Generatore_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     CType(Generatore_XML, clPompaDiCalore).RAFF_SettaTemperatureDefault()
 
                     ' The hydronic test uses the heating system (GUID_SI_H) for the cooling half
                     ' as well, so both halves get the same fluid.
                     If lsiida.Find(Centrale.GUID_SI_H).IsIdronico Then
-                        CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.IdronicoAcquaGlicole
+                        CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua
                     Else
                         If CentraleHHH.boolUTA = False Then
-                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.ARIAARIA
+                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_aria
                         End If
                     End If
                     CType(Generatore_XML, clPompaDiCalore).TemperaturaMediaProva = (CType(Generatore_XML, clPompaDiCalore).TemperaturaMandataProgetto + CType(Generatore_XML, clPompaDiCalore).TemperaturaRitornoProgetto) / 2
@@ -277,7 +277,7 @@ Partial Public Class ctrGestioneGeneratori
                             CType(Generatore_XML, clPompaDiCalore).TemperaturaMediaProva = 45
                             CType(Generatore_XML, clPompaDiCalore).TPozzoCaldo_RISC = 45
                             CType(Generatore_XML, clPompaDiCalore).TPozzoCaldo_ACS = 55
-                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.IdronicoAcquaGlicole
+                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua
                         Else
                             'se aeraulico imposto automaticamente le temperature
                             CType(Generatore_XML, clPompaDiCalore).TemperaturaMandataProgetto = 20
@@ -285,7 +285,7 @@ Partial Public Class ctrGestioneGeneratori
                             CType(Generatore_XML, clPompaDiCalore).TemperaturaMediaProva = 19.5
                             CType(Generatore_XML, clPompaDiCalore).TPozzoCaldo_RISC = 20
                             If CentraleHHH.boolUTA = False Then
-                                CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.ARIAARIA
+                                CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_aria
                             End If
                         End If
                         CType(Generatore_XML, clPompaDiCalore).TemperaturaMediaProva = (CType(Generatore_XML, clPompaDiCalore).TemperaturaMandataProgetto + CType(Generatore_XML, clPompaDiCalore).TemperaturaRitornoProgetto) / 2
@@ -315,14 +315,14 @@ Partial Public Class ctrGestioneGeneratori
                         Generatore_XML.AnnoInstallazione = frmI.Anno
                         Generatore_XML.AnnoCostruzione = frmI.Anno
                         Generatore_XML.AnnoManutenzione = frmI.Anno
-                        Generatore_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                        Generatore_XML.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         CType(Generatore_XML, clPompaDiCalore).RAFF_SettaTemperatureDefault()
 
                         If lsiida.Find(Centrale.GUID_SI_H).IsIdronico Then
-                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.IdronicoAcquaGlicole
+                            CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua
                         Else
                             If CentraleHHH.boolUTA = False Then
-                                CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.ARIAARIA
+                                CType(Generatore_XML, clPompaDiCalore).FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_aria
                             End If
                         End If
                         CType(Generatore_XML, clPompaDiCalore).TemperaturaMediaProva = (CType(Generatore_XML, clPompaDiCalore).TemperaturaMandataProgetto + CType(Generatore_XML, clPompaDiCalore).TemperaturaRitornoProgetto) / 2
@@ -362,8 +362,8 @@ Partial Public Class ctrGestioneGeneratori
                 Dim boolBloccaInserimento As Boolean = False
                 ' The cooling test overwrites the heating result. When the plant serves both, only
                 ' the cooling system's type decides the block.
-                If Centrale.Serve_H = True Then boolBloccaInserimento = Centrale.Tipologia_SI_H(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.MULTI
-                If Centrale.Serve_C = True Then boolBloccaInserimento = Centrale.Tipologia_SI_C(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.MULTI
+                If Centrale.Serve_H = True Then boolBloccaInserimento = Centrale.Tipologia_SI_H(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto
+                If Centrale.Serve_C = True Then boolBloccaInserimento = Centrale.Tipologia_SI_C(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto
 
                 If boolBloccaInserimento = True Then
                     MostraMessaggioDirettoMultiGeneratore(Centrale.Nome)
@@ -408,7 +408,7 @@ Partial Public Class ctrGestioneGeneratori
                     'se idGen = 0 sono partito dal pulsanbte nuovo e non devo fare controlli ma selezionare la categoria che mi interessa che sia presente o meno fisicamente in centrale
                     If idGen = 0 AndAlso frmraff.ShowDialog = Windows.Forms.DialogResult.OK Then 'seleziona generatore già presente
                         If idGen > 0 Then  'seleziono generatore per backup in ibrido
-                            CategoriaGeneratore = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_RISCALDAMENTO  'cioè caldaia per ibrido!
+                            CategoriaGeneratore = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE  'cioè caldaia per ibrido!
                         Else
                             CategoriaGeneratore = frmraff.categoria
                         End If
@@ -422,7 +422,7 @@ Partial Public Class ctrGestioneGeneratori
                     Else ' di li esco se sn partito da pulsante nuovo
                         If idGen > 0 Then
                             If idGen > 0 Then  'seleziono generatore per backup in ibrido
-                                CategoriaGeneratore = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_RISCALDAMENTO  'cioè caldaia per ibrido!
+                                CategoriaGeneratore = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE  'cioè caldaia per ibrido!
                             Else
                                 CategoriaGeneratore = frmraff.categoria
                             End If
@@ -450,7 +450,7 @@ Partial Public Class ctrGestioneGeneratori
                         pMetodoPerNuovo2013 = frm.Metodo
                         ' UNI_RA and UNI_VMC always clear Centrale.bool31. The same rule applies
                         ' at 406.
-                        If frm.Metodo = clProgetto.METODO_DI_CALCOLO.UNI_RA Or frm.Metodo = clProgetto.METODO_DI_CALCOLO.UNI_VMC Then
+                        If frm.Metodo = clProgetto.METODO_DI_CALCOLO.Analitico_B2 Or frm.Metodo = clProgetto.METODO_DI_CALCOLO.Analitico_B3 Then
                             Centrale.bool31 = False
                         End If
                     Else
@@ -465,7 +465,7 @@ Partial Public Class ctrGestioneGeneratori
                             TetaCutOff = frm.TetaCutOff
                             lAnnoInstallazione = frm.txtAnnoInstallazione.Text
                             pMetodoPerNuovo2013 = frm.Metodo
-                            If frm.Metodo = clProgetto.METODO_DI_CALCOLO.UNI_RA Or frm.Metodo = clProgetto.METODO_DI_CALCOLO.UNI_VMC Then
+                            If frm.Metodo = clProgetto.METODO_DI_CALCOLO.Analitico_B2 Or frm.Metodo = clProgetto.METODO_DI_CALCOLO.Analitico_B3 Then
                                 Centrale.bool31 = False
                             End If
                         Else
@@ -489,12 +489,12 @@ Partial Public Class ctrGestioneGeneratori
                 ' Archive data overwrites the generator only when idGen > 0 and SkipForm.
                 If idGen > 0 AndAlso SkipForm Then
                     Select Case CategoriaGeneratore
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             Archivi.Elementi.Generatore.ImportaDaArchivio_Biomassa(Generatore_XML, idGen, pMetodoPerNuovo2013, 80, 70, 1)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Generatore_XML, idGen, pMetodoPerNuovo2013, 80, 70, 1)
 
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_RAFFRESCAMENTO, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_RISCALDAMENTO
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             If raffrescamento = True Then
                                 Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(Generatore_XML, idGen, TetaCutOff)
                             Else
@@ -516,9 +516,9 @@ Partial Public Class ctrGestioneGeneratori
                             ClGlobal.prog.fpren_TeleRisc_Off = pren_non_riscaldabile
                             ClGlobal.prog.fpnren_TeleRisc_Off = pnren_non_riscaldabile
                             ClGlobal.prog.kem = kedn
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTTRICA
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                             Archivi.Elementi.Generatore.ImportaDaArchivio_EnergiaElettrica(Generatore_XML, idGen)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.IBRIDA
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA
                             Archivi.Elementi.Generatore.ImportaDaArchivio_Cogeneratore(Generatore_XML, idGen)
                     End Select
 

@@ -20,7 +20,7 @@ Partial Public Class ctrGestioneGeneratori
         g = Archivi.clCollezioneGeneratore_DB.RetrieveFromDB(ID_Gen, pFolderTemp, Nothing)
 
         Dim acc As New Archivi.cl_Accumulo
-        acc.Tipo = Archivi.cl_Accumulo.E_TIPO.COMPLETO
+        acc.Tipo = Archivi.cl_Accumulo.E_TIPO.Puffer
         acc.Servizio = g.GetServizio(pProgettoCorrente)
         acc.GUID_SI_C = Centrale.GUID_SI_C
         acc.GUID_SI_H = Centrale.GUID_SI_H
@@ -109,7 +109,7 @@ Partial Public Class ctrGestioneGeneratori
         Dim giaPresenteChHP As Boolean = False
         ' For cooling-only plants the category scan is skipped, so both flags stay False when
         ' PermessaCategoria is checked.
-        If (centraleOriginale.Servizio <> Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento) Then GiaPresentiCategorie(giaPresentePdC_HP, giaPresenteChHP)
+        If (centraleOriginale.Servizio <> Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C) Then GiaPresentiCategorie(giaPresentePdC_HP, giaPresenteChHP)
         If Not Archivi.clGeneratoreBase_XML.PermessaCategoria(giaPresentePdC_HP, giaPresenteChHP, numeroGeneratori(), pTipologiaGenerazione, GeneratoreXML_DB.Categoria) Then
             Dim msg = String.Format("Centrale [{0}]: non è possibile inserire un altro generatore di questo tipo.", centraleOriginale.Nome)
             MsgBox(msg, MsgBoxStyle.Exclamation, "TERMOLOG")
@@ -233,40 +233,40 @@ Partial Public Class ctrGestioneGeneratori
         Select Case GeneratoreXML_DB.Categoria
             ' The XML object is built for the category. GAS_COMBUSTIBILI_NON_FOSSILI is built as
             ' clPompaDiCalore, just like POMPE_DI_CALORE.
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_COMBUSTIBILI_FOSSILI
-                NuovoGeneratoreXML = New Archivi.clGeneratore_Gas_CombustibileFossile(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida, 2000)
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
+                NuovoGeneratoreXML = New Archivi.clGeneratore_Gas_CombustibileFossile(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, 2000)
                 CType(NuovoGeneratoreXML, Archivi.clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione = pProgettoCorrente.MetodoDiCalcolo_2013
                 ' The flag is True only when ACS is not centralised and the target plant serves
                 ' heating only.
-                CType(NuovoGeneratoreXML, Archivi.clGeneratore_Gas_CombustibileFossile).prospetto31_GeneratoreDiRelazione = (Not pEdificio.CENTRALIZZATO_ACS) And (pEdificio.CentraliTermiche.Find(GUIDCentrale).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                CType(NuovoGeneratoreXML, Archivi.clGeneratore_Gas_CombustibileFossile).prospetto31_GeneratoreDiRelazione = (Not pEdificio.CENTRALIZZATO_ACS) And (pEdificio.CentraliTermiche.Find(GUIDCentrale).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                 '
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
-                NuovoGeneratoreXML = New Archivi.clGeneratore_Biomassa(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida)
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
+                NuovoGeneratoreXML = New Archivi.clGeneratore_Biomassa(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
                 CType(NuovoGeneratoreXML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione = pProgettoCorrente.MetodoDiCalcolo_2013
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE
-                NuovoGeneratoreXML = New Archivi.clPompaDiCalore(pFolderTemp, GUIDCentrale, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida)
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+                NuovoGeneratoreXML = New Archivi.clPompaDiCalore(pFolderTemp, GUIDCentrale, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_COMBUSTIBILI_NON_FOSSILI
-                NuovoGeneratoreXML = New Archivi.clPompaDiCalore(pFolderTemp, GUIDCentrale, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_COMBUSTIBILI_NON_FOSSILI, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida)
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
+                NuovoGeneratoreXML = New Archivi.clPompaDiCalore(pFolderTemp, GUIDCentrale, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
 
             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
-                NuovoGeneratoreXML = New Archivi.clCogeneratori(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida)
+                NuovoGeneratoreXML = New Archivi.clCogeneratori(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
 
             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
-                NuovoGeneratoreXML = New Archivi.clTeleriscaldamento(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida)
+                NuovoGeneratoreXML = New Archivi.clTeleriscaldamento(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTRICA
-                NuovoGeneratoreXML = New Archivi.clGeneratore_EnergiaElettrica(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ibrida)
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
+                NuovoGeneratoreXML = New Archivi.clGeneratore_EnergiaElettrica(pFolderTemp, GUIDCentrale, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
 
         End Select
         'Genero Generatore Reversibile 2° e concludo
         If Not IsNothing(GeneratoreXML_DB_reversibile) Then
             Select Case GeneratoreXML_DB_reversibile.Categoria
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE
-                    NuovoGeneratoreXML_reversibile = New Archivi.clPompaDiCalore(pFolderTemp, GuidNuovoIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPE_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_COMBUSTIBILI_NON_FOSSILI
-                    NuovoGeneratoreXML_reversibile = New Archivi.clPompaDiCalore(pFolderTemp, GuidNuovoIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_COMBUSTIBILI_NON_FOSSILI, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+                    NuovoGeneratoreXML_reversibile = New Archivi.clPompaDiCalore(pFolderTemp, GuidNuovoIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
+                    NuovoGeneratoreXML_reversibile = New Archivi.clPompaDiCalore(pFolderTemp, GuidNuovoIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
             End Select
         End If
 
@@ -506,10 +506,10 @@ Partial Public Class ctrGestioneGeneratori
                         For Each gen In InfoListaGeneratori_DB
                             ' The flag is set by BIOMASSA generators. Having both BIOMASSA and
                             ' fossil gas refuses index 1. Indices other than 0 and 1 return False.
-                            If gen.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA Then
+                            If gen.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                                 esistePDC = True
                             Else
-                                If gen.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_COMBUSTIBILI_FOSSILI Then
+                                If gen.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                                     esisteCaldaia = True
                                 Else
                                 End If

@@ -103,17 +103,17 @@ Partial Public Class ctrGestioneGeneratori
         ' event.
         Select Case servizioCT
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 RaiseEvent ev_nuovoGeneratore(False, True, idCentraleTermica)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 RaiseEvent ev_nuovoGeneratore(True, False, idCentraleTermica)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 '? 04/07/2013 - Niente accumulo
                 RaiseEvent ev_nuovoGeneratore(True, False, idCentraleTermica)
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 RaiseEvent ev_nuovoGeneratore(False, False, idCentraleTermica)
 
         End Select
@@ -155,7 +155,7 @@ Partial Public Class ctrGestioneGeneratori
         ' Cooling plants leave the non-MiTE cost out of the total. Example: MiTE 1000, non-MiTE
         ' 300, VAT 200 gives 1,200.00 for cooling and 1,500.00 otherwise. CSng keeps about seven
         ' significant digits before the N2 formatting, which uses the current culture.
-        If Me.ServizioCentrale = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO Then
+        If Me.ServizioCentrale = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
             Me.txtCostoTotale.Text = CSng(Me.txtCostoMite.Value + Me.txtCostoIVA.Value).ToString("N2")
         Else
             Me.txtCostoTotale.Text = CSng(Me.txtCostoMite.Value + Me.txtCostoNonMite.Value + Me.txtCostoIVA.Value).ToString("N2")
@@ -280,11 +280,11 @@ Partial Public Class ctrGestioneGeneratori
         ' Cooling plants pass True as the first argument, and every other service passes False.
         Select Case pCentrale.Servizio
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
-                Me.Nuovo(True, 0, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BASE, False)
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
+                Me.Nuovo(True, 0, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, False)
 
             Case Else
-                Me.Nuovo(False, 0, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BASE, False)
+                Me.Nuovo(False, 0, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, False)
 
         End Select
 
@@ -457,7 +457,7 @@ Partial Public Class ctrGestioneGeneratori
         ' hydraulic connection are shown only for RISC_ACS and RISC_ACS_RAFFR. Every other case
         ' forces the ACS priority to index 1, which the comments describe as "ACS first".
         Select Case ServizioCentrale
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
 
                 '- Riscaldamento
                 Me.cmb2014_SIH.Visible = True
@@ -483,7 +483,7 @@ Partial Public Class ctrGestioneGeneratori
                 '- 04/09/2017 - Tipo di collegamento idraulico
                 Me.tipCollegamentoCentrale.Visible = False
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
                 Me.cmb2014_SIW.Visible = True
                 Me.LabelW1.Visible = True
@@ -506,7 +506,7 @@ Partial Public Class ctrGestioneGeneratori
                 '- 04/09/2017 - Tipo di collegamento idraulico
                 Me.tipCollegamentoCentrale.Visible = False
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                 '- Riscaldametno
                 Me.cmb2014_SIH.Visible = True
@@ -527,7 +527,7 @@ Partial Public Class ctrGestioneGeneratori
                 Me.lblTipoC.Visible = False
                 Me.cmb2014_SIC.Visible = False
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                 '-    1) Raffrescamento 
                 Me.cmb2014_SIC.Visible = True
@@ -549,7 +549,7 @@ Partial Public Class ctrGestioneGeneratori
                 '- 04/09/2017 - Tipo di collegamento idraulico
                 Me.tipCollegamentoCentrale.Visible = False
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_RAFFR
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
 
                 Me.cmb2014_SIH.Visible = True
                 Me.LabelH.Visible = True
@@ -570,7 +570,7 @@ Partial Public Class ctrGestioneGeneratori
                 '- 04/09/2017 - Tipo di collegamento idraulico
                 Me.tipCollegamentoCentrale.Visible = False
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_ACS_RAFFR
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
 
                 '- Riscaldametno
                 Me.cmb2014_SIH.Visible = True

@@ -99,9 +99,9 @@ Partial Public Class ctrGestioneGeneratori
                     End If
 
                     If CentraleH.Serve_W Then
-                        pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_RAFF
+                        pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                     Else
-                        pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_PREP_CAL
+                        pCentrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     End If
 
                     pCentrale.GUID_SI_C = CentraleW.GUID_SI_C
@@ -170,14 +170,14 @@ Partial Public Class ctrGestioneGeneratori
         ' offered only when the building has a cooling system. A plant whose service is missing
         ' from this list falls back to the first item in Mostra.
         cmb2014_Servizio.Items.Clear()
-        cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RISCALDAMENTO))
-        cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_ACS))
-        cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS))
+        cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H))
+        cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W))
+        cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW))
         If pProgettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False Then
             'DM 192/23
-            cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_CLIMATIZZAZIONE_ESTIVA))
-            cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_PREP_CAL))
-            cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_RAFF))
+            cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C))
+            cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC))
+            cmb2014_Servizio.Items.Add(cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW))
         End If
         cmb2014_Servizio.EndUpdate()
 
@@ -317,10 +317,10 @@ Partial Public Class ctrGestioneGeneratori
         If pCentrale.Ibrida Then
             ' For a hybrid, the shown service comes from the whole pair rather than from
             ' pCentrale.Servizio alone.
-            If pEdificio.CentraliTermiche.GetServiziCentraleIbrida(pCentrale) = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_RAFF Then
-                cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_RAFF)
+            If pEdificio.CentraliTermiche.GetServiziCentraleIbrida(pCentrale) = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW Then
+                cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
             Else
-                cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_PREP_CAL)
+                cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
             End If
         Else
             cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(pCentrale.Servizio)
@@ -473,27 +473,27 @@ Partial Public Class ctrGestioneGeneratori
 
         Select Case ServizioCentrale
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_RISCALDAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 servonoH = True
                 mostraUTA = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 mostraUTA = False
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 servonoH = True
                 mostraUTA = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_CLIMATIZZAZIONE_ESTIVA
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 servonoC = True
                 mostraUTA = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_PREP_CAL
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 servonoC = True
                 servonoH = True
                 mostraUTA = True
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_ACS_RAFF
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                 servonoC = True
                 servonoH = True
                 mostraUTA = True
@@ -568,7 +568,7 @@ Partial Public Class ctrGestioneGeneratori
 
         Dim idx As Integer = -1
 
-        For Each c As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(E_TIPO_SOSTITUZIONES.SOSTITUZIONE_GENERATORE_CALORE, E_TIPO_STRUTTURAS.GENERATORE_O_SISTEMA_ELETTRICO, E_SOTTOTIPO.NULLO, ServizioCentrale, Not ClGlobal.prog.SuperBonusProgettista)
+        For Each c As Archivi.BonusFiscali.clCategoriaMiTE In ClGlobal.prog.CategorieDecretoMiTE.CategoriePerIntervento(E_TIPO_SOSTITUZIONES.E_GENERATORE, E_TIPO_STRUTTURAS.Tutte, E_SOTTOTIPO.NonAssegnato, ServizioCentrale, Not ClGlobal.prog.SuperBonusProgettista)
             cmbMite.Items.Add(New clElementoCombo(c.Nome, c.Categoria, String.Empty))
             If c.Categoria = currentMite Then idx = cmbMite.Items.Count - 1
         Next
@@ -584,7 +584,7 @@ Partial Public Class ctrGestioneGeneratori
         End If
 
         ' A cooling-only plant has a single total-cost field, so the non-MiTE cost is hidden.
-        If ServizioCentrale = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SOLO_CLIMATIZZAZIONE_ESTIVA Then
+        If ServizioCentrale = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
             lblCostoMite.Text = "Totale costo"
             lblCostoNonMite.Visible = False
             txtCostoNonMite.Visible = False

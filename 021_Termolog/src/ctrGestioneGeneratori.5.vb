@@ -70,7 +70,7 @@ Partial Public Class ctrGestioneGeneratori
             butAccumuloNuovo.Image = My.Resources.accumulo_16
 
             cmbRipartizionePotenze.Items.Clear()
-            Globale.FillComboWithEnum(cmbRipartizionePotenze, clProgetto.E_RIPARTIZIONE_IMPIANTO.PROGETTISTA)
+            Globale.FillComboWithEnum(cmbRipartizionePotenze, clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_percentuale_imposta)
 
             ' 2015.04
             RensaTra.HelperUserControl.HelperTextBox.InitNumericTextbox(txtValoreRipartizionePotenze, 1000000, 2, 0)
@@ -311,7 +311,7 @@ Partial Public Class ctrGestioneGeneratori
             ' place of r2.
             If creaSeNonEsiste Then
                 r2 = New cl_Ramificazione_H(ClGlobal.edificio.SistemiImpiantistici_H.Find(guidSIF).GUID)
-                r2.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+                r2.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.H)
                 Zona.Ramificazioni_H.Add(r2)
             End If
 
@@ -350,7 +350,7 @@ Partial Public Class ctrGestioneGeneratori
         Else
             If creaSeNonEsiste Then
                 r2 = New cl_Ramificazione_C(ClGlobal.edificio.SistemiImpiantistici_C.Find(guidSIF).GUID)
-                r2.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+                r2.Nome = cl_Ramificazione.CreaNome_Default(1, clDati.E_SINGOLO_SERVIZIO.C)
                 Zona.Ramificazioni_C.Add(r2)
             End If
 

@@ -67,9 +67,9 @@ Partial Public Class ctrGestioneGeneratori
             If pCentrale.Serve_W OrElse ct_ibrido.Serve_W Then
                 ' tipoImpiantoElettrico is assigned only in this hybrid branch. It is heating plus
                 ' DHW when either of the two plants has Serve_W set.
-                tipoImpiantoElettrico = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_acs
+                tipoImpiantoElettrico = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
             Else
-                tipoImpiantoElettrico = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                tipoImpiantoElettrico = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
             End If
         End If
 
@@ -158,11 +158,11 @@ Partial Public Class ctrGestioneGeneratori
         ' The node Name holds GUID_XML, which is the key used for the generator's XML file.
         nodoGeneratore.Name = infoGen.GUID_XML
         Select Case Servizio
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_acs
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 ' DataKeyString is "2" for heating plus DHW and "0" for heating only. Any other
                 ' service stores its enum value converted to text.
                 nodoGeneratore.DataKeyString = "2"
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 nodoGeneratore.DataKeyString = "0"
             Case Else
                 nodoGeneratore.DataKeyString = Servizio
@@ -247,11 +247,11 @@ Partial Public Class ctrGestioneGeneratori
         If idGen > 0 Then
 
             Select Case categoria
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     Archivi.Elementi.Generatore.ImportaDaArchivio_Biomassa(generatoreXML, idGen, pProgettoCorrente.MetodoDiCalcolo_2013, 80, 70, 1)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(generatoreXML, idGen, pProgettoCorrente.MetodoDiCalcolo_2013, 80, 70, 1)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_elettrica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Calore_GAS
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                     If raffrescamento Then
                         Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Raffrescamento(generatoreXML, idGen, thetacutoff)
                     Else
@@ -264,9 +264,9 @@ Partial Public Class ctrGestioneGeneratori
                     Archivi.ClGlobal.prog.fpren_TeleRisc_Off = fpn
                     Archivi.ClGlobal.prog.fpnren_TeleRisc_Off = fpr
                     Archivi.ClGlobal.prog.kem = kem
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.fotovoltaico
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                     Archivi.Elementi.Generatore.ImportaDaArchivio_EnergiaElettrica(generatoreXML, idGen)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.cogeneratore
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                     Archivi.Elementi.Generatore.ImportaDaArchivio_Cogeneratore(generatoreXML, idGen)
             End Select
 

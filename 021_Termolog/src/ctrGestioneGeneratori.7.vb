@@ -36,8 +36,8 @@ Partial Public Class ctrGestioneGeneratori
 
         If Not Raffrescamento Then
             Select Case categoria
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS
-                    generatoreXML = New Archivi.clGeneratore_Gas_CombustibileFossile(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, 2000)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
+                    generatoreXML = New Archivi.clGeneratore_Gas_CombustibileFossile(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
                     If creaNuovo Then
                         CType(generatoreXML, Archivi.clGeneratore_Gas_CombustibileFossile).MetodoCalcolo_GeneratoreDiRelazione = Me.pMetodoPerNuovo2013
                     End If
@@ -45,7 +45,7 @@ Partial Public Class ctrGestioneGeneratori
                     ' True only when the building has no centralised hot-water service and this
                     ' plant's service is RiscaldInsufficiente. This flag is set only for GAS, and
                     ' for both new and existing generators.
-                    CType(generatoreXML, Archivi.clGeneratore_Gas_CombustibileFossile).prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And (pEdificio.CentraliTermiche.Find(Me.pGUIDCentraleTermica).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RiscaldInsufficiente)
+                    CType(generatoreXML, Archivi.clGeneratore_Gas_CombustibileFossile).prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And (pEdificio.CentraliTermiche.Find(Me.pGUIDCentraleTermica).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
 
 
@@ -82,8 +82,8 @@ Partial Public Class ctrGestioneGeneratori
                         End If
                     End Using
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
-                    generatoreXML = New Archivi.clGeneratore_Biomassa(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
+                    generatoreXML = New Archivi.clGeneratore_Biomassa(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     If creaNuovo Then
                         CType(generatoreXML, Archivi.clGeneratore_Biomassa).MetodoCalcolo_GeneratoreDiRelazione = Me.pMetodoPerNuovo2013
                     End If
@@ -107,7 +107,7 @@ Partial Public Class ctrGestioneGeneratori
                     End Using
 
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
-                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -155,7 +155,7 @@ Partial Public Class ctrGestioneGeneratori
                                     For Each Gen_Rev_DB In INFO_GeneratoreCompl_revers_DB
                                         If Gen_Rev_DB.GUIDPDCReversibile = currGen_DB.GUIDPDCReversibile Then
                                             'carico il pdc reversibile e lo mando al frm
-                                            PDC_Rev = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                                            PDC_Rev = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                                             PDC_Rev.CaricaDaXML(Gen_Rev_DB.GUID_XML, centrale_Ibrida.GUID)
                                             If anno > 0 Then
                                                 generatoreXML.AnnoCostruzione = anno
@@ -183,10 +183,10 @@ Partial Public Class ctrGestioneGeneratori
                         ' reduced to plain heating or plain cooling. The generator is then not
                         ' recorded under the main service's category.
                         Select Case generatoreXML.Servizio
-                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentroGAS_RC 'non faccio inserire un pdc descritto( con relativa batteria del servizio complementare) come della stessa categoria del servizio principale
-                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
-                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentroGAS_RF
-                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC 'non faccio inserire un pdc descritto( con relativa batteria del servizio complementare) come della stessa categoria del servizio principale
+                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
+                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         End Select
                     End If
 
@@ -226,10 +226,10 @@ Partial Public Class ctrGestioneGeneratori
                         End If
                     End Using
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SISTEMA_ELETTRICO
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     ' An electric system uses the heat-pump class and editor with its own
                     ' category, and gets the same hybrid pairing as a heat pump.
-                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SISTEMA_ELETTRICO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -267,7 +267,7 @@ Partial Public Class ctrGestioneGeneratori
                                     For Each Gen_Rev_DB In INFO_GeneratoreCompl_revers_DB
                                         If Gen_Rev_DB.GUIDPDCReversibile = currGen_DB.GUIDPDCReversibile Then
                                             'carico il pdc reversibile e lo mando al frm
-                                            PDC_REV = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                                            PDC_REV = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                                             PDC_REV.CaricaDaXML(Gen_Rev_DB.GUID_XML, centrale_Ibrida.GUID)
                                             PDC_REV_GUID = Gen_Rev_DB.GUID_XML
                                             If (creaNuovo) Then
@@ -282,10 +282,10 @@ Partial Public Class ctrGestioneGeneratori
                         Next
                     Else
                         Select Case generatoreXML.Servizio
-                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentroGAS_RC 'non faccio inserire un pdc descritto( con relativa batteria del servizio complementare) come della stessa categoria del servizio principale
-                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
-                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentroGAS_RF
-                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC 'non faccio inserire un pdc descritto( con relativa batteria del servizio complementare) come della stessa categoria del servizio principale
+                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
+                                generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         End Select
                     End If
 #End Region
@@ -315,8 +315,8 @@ Partial Public Class ctrGestioneGeneratori
                     End Using
 
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORI
-                    generatoreXML = New Archivi.clCogeneratori(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
+                    generatoreXML = New Archivi.clCogeneratori(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -334,7 +334,7 @@ Partial Public Class ctrGestioneGeneratori
                     End Using
 
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
-                    generatoreXML = New Archivi.clTeleriscaldamento(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                    generatoreXML = New Archivi.clTeleriscaldamento(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -354,8 +354,8 @@ Partial Public Class ctrGestioneGeneratori
                         End If
                     End Using
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.FORNITURA_ELETTRICA
-                    generatoreXML = New Archivi.clGeneratore_EnergiaElettrica(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
+                    generatoreXML = New Archivi.clGeneratore_EnergiaElettrica(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -378,7 +378,7 @@ Partial Public Class ctrGestioneGeneratori
             ' category returns False and leaves generatoreXML as passed.
             Select Case categoria
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
-                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -389,7 +389,7 @@ Partial Public Class ctrGestioneGeneratori
                     Using frm As New frmPompaDiCalore(CType(generatoreXML, Archivi.clPompaDiCalore), Nothing, "")
                         ' The service is forced to CentriGANIBRIDO while editing. After OK it is
                         ' replaced with the plant's service.
-                        generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO 'forzo il servizio del generatore
+                        generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C 'forzo il servizio del generatore
                         If creaNuovo Then
                             ' Default cooling temperatures are applied only to new generators,
                             ' after the service is forced and before the form is shown.
@@ -405,8 +405,8 @@ Partial Public Class ctrGestioneGeneratori
                         End If
                     End Using
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SISTEMA_ELETTRICO
-                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SISTEMA_ELETTRICO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -415,7 +415,7 @@ Partial Public Class ctrGestioneGeneratori
                     End If
                     If Not Me.SkipForm Then ImportaDaArchivio(idGen,categoria,Raffrescamento,generatoreXML,Now.Year,GUID_XML, thetacutoff)
                     Using frm As New frmPompaDiCalore(CType(generatoreXML, Archivi.clPompaDiCalore), Nothing, "")
-                        generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO 'forzo il servizio del generatore
+                        generatoreXML.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C 'forzo il servizio del generatore
                         If creaNuovo Then
                             Call CType(generatoreXML, Archivi.clPompaDiCalore).RAFF_SettaTemperatureDefault()
                         End If
@@ -445,10 +445,10 @@ Partial Public Class ctrGestioneGeneratori
         GiaPresente_GAS = False
         GiaPresente_BIOMASSA = False
         For Each _InfoGeneratore As Archivi.clGeneratore_DB In Me.InfoListaGeneratori_DB
-            If _InfoGeneratore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS Then
+            If _InfoGeneratore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                 GiaPresente_GAS = True
                 Exit For
-            ElseIf _InfoGeneratore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA Then
+            ElseIf _InfoGeneratore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                 GiaPresente_BIOMASSA = True
                 Exit For
             End If

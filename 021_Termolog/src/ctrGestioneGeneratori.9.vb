@@ -147,7 +147,7 @@ Partial Public Class ctrGestioneGeneratori
             Case 0
 
 
-                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRiscaldamento
+                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Centrale.GUID_SI_H = SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex).GUID
 
                 For Each cent As cl_CentraleTermica In CentraliAttive
@@ -166,7 +166,7 @@ Partial Public Class ctrGestioneGeneratori
                 Next
 
             Case 1
-                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloACS
+                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Centrale.GUID_SI_W = SistemiImpiantistici_W(cmb2014_SIW.SelectedIndex).GUID
 
                 For Each cent As cl_CentraleTermica In CentraliAttive
@@ -180,14 +180,14 @@ Partial Public Class ctrGestioneGeneratori
                     End If
                 Next
             Case 2
-                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Combinata_SI_SIW
+                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                 Centrale.GUID_SI_H = SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex).GUID
                 Centrale.GUID_SI_W = SistemiImpiantistici_W(cmb2014_SIW.SelectedIndex).GUID
 
                 ' A heating system of type Combinato_con_ACS needs an extra confirmation later
                 ' (see the check on Espandi_Caldo_A_CombinataSenzaCald_ACS).
-                If SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Combinato_con_ACS Then
+                If SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto Then
                     Espandi_Caldo_A_CombinataSenzaCald_ACS = True
                 End If
 
@@ -218,7 +218,7 @@ Partial Public Class ctrGestioneGeneratori
                 Next
 
             Case 3
-                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloRaffrescamento
+                Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Centrale.GUID_SI_C = SistemiImpiantistici_C(cmb2014_SIC.SelectedIndex).GUID
 
                 For Each cent As cl_CentraleTermica In CentraliAttive
@@ -237,7 +237,7 @@ Partial Public Class ctrGestioneGeneratori
                 ' The service is forced only for a new plant. An existing one keeps its stored
                 ' service, and Serve_H / Serve_C decide which system links are filled.
                 If pNuovoInserimentoCentrale Then
-                    Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CombinataSenzaACS
+                    Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 End If
 
                 If Centrale.Serve_H Then
@@ -278,7 +278,7 @@ Partial Public Class ctrGestioneGeneratori
             Case 5
 
                 If pNuovoInserimentoCentrale Then
-                    Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Combinata
+                    Centrale.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                 End If
 
                 If Centrale.Serve_H Then
@@ -297,7 +297,7 @@ Partial Public Class ctrGestioneGeneratori
                     Espandi_Freddo_A_CombinataSenzaCald_ACS = True
                 End If
 
-                If SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Combinato_con_ACS Then
+                If SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex).Tipologia = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto Then
                     Espandi_Caldo_A_CombinataSenzaCald_ACS = True
                 End If
 
@@ -368,7 +368,7 @@ Partial Public Class ctrGestioneGeneratori
         pCentrale.GUID_UTA = ""
         ' A hot-water-only plant never has an air-handling unit. Otherwise GUID_UTA, reset just
         ' above, is set only when the box is checked and an item is chosen.
-        If cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SoloACS) Then
+        If cmb2014_Servizio.Text = cl_CentraleTermica.Servizio_DaEnum_aString(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W) Then
             pCentrale.boolUTA = False
         Else
             pCentrale.boolUTA = chkUTA.Checked

@@ -504,7 +504,7 @@ Partial Class ctrGestioneGeneratori
         txtValoreRipartizionePotenze.BackColor = Color.FromArgb(CByte(255), CByte(255), CByte(255))
         resources.ApplyResources(txtValoreRipartizionePotenze, "txtValoreRipartizionePotenze")
         txtValoreRipartizionePotenze.Name = "txtValoreRipartizionePotenze"
-        txtValoreRipartizionePotenze.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Contabile
+        txtValoreRipartizionePotenze.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         txtValoreRipartizionePotenze.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         txtValoreRipartizionePotenze.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         txtValoreRipartizionePotenze.ValoreMaxValidazione = 0R
@@ -675,7 +675,7 @@ Partial Class ctrGestioneGeneratori
         txtCostoIVA.BackColor = Color.FromArgb(CByte(255), CByte(255), CByte(255))
         resources.ApplyResources(txtCostoIVA, "txtCostoIVA")
         txtCostoIVA.Name = "txtCostoIVA"
-        txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Contabile
+        txtCostoIVA.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         txtCostoIVA.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         txtCostoIVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         txtCostoIVA.ValoreMaxValidazione = 0R
@@ -693,7 +693,7 @@ Partial Class ctrGestioneGeneratori
         txtCostoNonMite.BackColor = Color.FromArgb(CByte(255), CByte(255), CByte(255))
         resources.ApplyResources(txtCostoNonMite, "txtCostoNonMite")
         txtCostoNonMite.Name = "txtCostoNonMite"
-        txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Contabile
+        txtCostoNonMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         txtCostoNonMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         txtCostoNonMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         txtCostoNonMite.ValoreMaxValidazione = 0R
@@ -740,7 +740,7 @@ Partial Class ctrGestioneGeneratori
         txtCostoMite.BackColor = Color.FromArgb(CByte(255), CByte(255), CByte(255))
         resources.ApplyResources(txtCostoMite, "txtCostoMite")
         txtCostoMite.Name = "txtCostoMite"
-        txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Contabile
+        txtCostoMite.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         txtCostoMite.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         txtCostoMite.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         txtCostoMite.ValoreMaxValidazione = 0R

@@ -88,10 +88,10 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
             '
             '
             cmbUbicazioneAccumulo.Items.Clear()
-            cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Ambiente_riscaldato))
-            cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Ambiente_non_riscaldato))
+            cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato))
+            cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato))
             cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Esterno))
-            cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Soggiace_alla_temperatura_del_fluido))
+            cmbUbicazioneAccumulo.Items.Add(TERMOLOG.Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(TERMOLOG.Archivi.cl_Accumulo.E_UBICAZIONE.Centrale_Termica))
             '
             cmbUbicazioneAccumulo.SelectedIndex = 0
 
@@ -134,10 +134,10 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
         '
         If cmb2014_Servizio.Items.Count = 0 Then
-            cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_riscaldamento))
-            cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_produzione_ACS))
-            cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento_e_produzione_ACS))
-            If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_raffrescamento))
+            cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H))
+            cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W))
+            cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW))
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then cmb2014_Servizio.Items.Add(Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C))
 
         End If
 
@@ -194,22 +194,22 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 ' to "". For example, riscaldamento_e_produzione_ACS copies GUID_SI_H and
                 ' GUID_SI_W from the plant and leaves GUID_SI_C empty.
                 Select Case generatore.Servizio
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_riscaldamento
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         Accumulo.GUID_SI_H = central.GUID_SI_H
                         Accumulo.GUID_SI_W = ""
                         Accumulo.GUID_SI_C = ""
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_produzione_ACS
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         Accumulo.GUID_SI_H = ""
                         Accumulo.GUID_SI_W = central.GUID_SI_W
                         Accumulo.GUID_SI_C = ""
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento_e_produzione_ACS
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         Accumulo.GUID_SI_H = central.GUID_SI_H
                         Accumulo.GUID_SI_W = central.GUID_SI_W
                         Accumulo.GUID_SI_C = ""
 
-                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_raffrescamento
+                    Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         Accumulo.GUID_SI_H = ""
                         Accumulo.GUID_SI_W = ""
                         Accumulo.GUID_SI_C = central.GUID_SI_C
@@ -217,7 +217,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
             Else
                 ' This user-choice type leaves Servizio and the system GUIDs unset here and
                 ' enables the service combo, so the user picks the service.
-                If tipo = Archivi.cl_Accumulo.E_TIPO.SceltaDaUtente_AccumuloVanoMantenimento_2013 Then
+                If tipo = Archivi.cl_Accumulo.E_TIPO.NonDefinito Then
                     'possibilità all'utente di scegliere quale servizio a cui è collegato - con lo stesso accumulo
                     cmb2014_Servizio.Enabled = True
 
@@ -231,22 +231,22 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                     cmb2014_SIC.Enabled = False
 
                     Select Case central.Servizio
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_riscaldamento
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                             Accumulo.GUID_SI_H = central.GUID_SI_H
                             Accumulo.GUID_SI_W = ""
                             Accumulo.GUID_SI_C = ""
 
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_produzione_ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             Accumulo.GUID_SI_H = ""
                             Accumulo.GUID_SI_W = central.GUID_SI_W
                             Accumulo.GUID_SI_C = ""
 
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.riscaldamento_e_produzione_ACS
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             Accumulo.GUID_SI_H = central.GUID_SI_H
                             Accumulo.GUID_SI_W = central.GUID_SI_W
                             Accumulo.GUID_SI_C = ""
 
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_raffrescamento
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                             Accumulo.GUID_SI_H = ""
                             Accumulo.GUID_SI_W = ""
                             Accumulo.GUID_SI_C = central.GUID_SI_C
@@ -262,7 +262,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
             Me.NuovoInserimento_2013 = False
 
-            If Accumulo.Tipo = Archivi.cl_Accumulo.E_TIPO.SceltaDaUtente_AccumuloVanoMantenimento_2013 Then
+            If Accumulo.Tipo = Archivi.cl_Accumulo.E_TIPO.NonDefinito Then
                 'possibilità all'utente di scegliere quale servizio a cui è collegato - con lo stesso accumulo
                 cmb2014_Servizio.Enabled = True
 

@@ -92,7 +92,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         accumuloCorrente.Teta_s = txtTeta_s.Value
         ' This check reads Servizio as it stands on the tank, so Registra has to set Servizio
         ' before calling this method.
-        If accumuloCorrente.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Climatizzazione_estiva Then
+        If accumuloCorrente.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
             ' A cooling storage temperature above 26 is capped at 26.
             If accumuloCorrente.Teta_s > 26 Then
                 accumuloCorrente.Teta_s = 26
@@ -135,7 +135,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                     accumuloCorrente.ID_ZonaConfinante_2013 = Math.Abs(CInt(DirectCast(cmbZonaCompetenza.SelectedItem, Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva))
                 End If
 
-            Case cl_Accumulo.E_UBICAZIONE.Ambiente_non_climatizzato_o_esterno
+            Case cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato
                 ' Here InfoAggiuntiva is stored as it is, with no change of sign.
                 accumuloCorrente.ID_ZonaConfinante_2013 = DirectCast(cmbZonaCompetenza.SelectedItem, Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva
         End Select
@@ -152,10 +152,10 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
         If Controllo() = False Then Return False
 
-        If Accumulo.Tipo = TERMOLOG.Archivi.cl_Accumulo.E_TIPO.ACCUMULO_SANITARIO Then
+        If Accumulo.Tipo = TERMOLOG.Archivi.cl_Accumulo.E_TIPO.Centrale Then
 
             ' A sanitary tank cannot be assigned the combined heating and hot-water service.
-            If cmb2014_Servizio.Text = TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_produzione_acqua_calda_sanitaria) Then
+            If cmb2014_Servizio.Text = TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
 
                 MsgBox(My.Resources.Un_accumulo_di_sistema_impiant, MsgBoxStyle.Information, My.Resources.Attenzione)
                 Return False
@@ -196,19 +196,19 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         ' Servizio_DaEnum_aString exactly. These checks make sure that every combo indexed below
         ' has a selection.
         Select Case cmb2014_Servizio.Text
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                 If cmb2014_SIH.SelectedIndex = -1 Then
                     MsgBox(My.Resources.E_necessario_selezionare_il_si, 48 + 0, My.Resources.Attenzione)
                     cmb2014_SIH.Focus()
                     Return False
                 End If
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_ACS)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
                 If cmb2014_SIW.SelectedIndex = -1 Then
                     MsgBox(My.Resources.E_necessario_selezionare_il_si0, 48 + 0, My.Resources.Attenzione)
                     cmb2014_SIW.Focus()
                     Return False
                 End If
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_produzione_acqua_calda_sanitaria)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW)
                 If cmb2014_SIH.SelectedIndex = -1 Then
                     MsgBox(My.Resources.E_necessario_selezionare_il_si, 48 + 0, My.Resources.Attenzione)
                     cmb2014_SIH.Focus()
@@ -221,7 +221,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                     Return False
                 End If
             ' Produzione_unica needs all three systems selected.
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_unica)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
                 If cmb2014_SIH.SelectedIndex = -1 Then
                     MsgBox(My.Resources.E_necessario_selezionare_il_si, 48 + 0, My.Resources.Attenzione)
                     cmb2014_SIH.Focus()
@@ -238,7 +238,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                     Return False
                 End If
 
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Climatizzazione_estiva)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                 If cmb2014_SIC.SelectedIndex = -1 Then
                     MsgBox(My.Resources.E_necessario_selezionare_il_si1, 48 + 0, My.Resources.Attenzione)
                     cmb2014_SIC.Focus()
@@ -252,23 +252,23 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
         'Memorizzo quale sistema impiantistico è associato(da cui sono scaldato -- selezionati da me nel combo)
         Select Case cmb2014_Servizio.Text
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
-                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 ' The combo index is used directly as an index into the collection, so each combo
                 ' must list its systems in the same order as its collection.
                 Accumulo.GUID_SI_H = DirectCast(SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_ACS)
-                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_ACS
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
+                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Accumulo.GUID_SI_W = DirectCast(SistemiImpiantistici_W(cmb2014_SIW.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_produzione_acqua_calda_sanitaria)
-                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_produzione_acqua_calda_sanitaria
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW)
+                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                 Accumulo.GUID_SI_H = DirectCast(SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
                 Accumulo.GUID_SI_W = DirectCast(SistemiImpiantistici_W(cmb2014_SIW.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Climatizzazione_estiva)
-                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Climatizzazione_estiva
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
+                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Accumulo.GUID_SI_C = DirectCast(SistemiImpiantistici_C(cmb2014_SIC.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_unica)
-                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_unica
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
+                Accumulo.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                 Accumulo.GUID_SI_H = DirectCast(SistemiImpiantistici_H(cmb2014_SIH.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
                 Accumulo.GUID_SI_W = DirectCast(SistemiImpiantistici_W(cmb2014_SIW.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
                 Accumulo.GUID_SI_C = DirectCast(SistemiImpiantistici_C(cmb2014_SIC.SelectedIndex), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID
@@ -289,14 +289,14 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
             Edificio.Accumuli.Add(Accumulo)
             ' Only a BOLLITORE is linked back to its generator. guidcentrale and idgeneratore must
             ' be set before Registra is called.
-            If Accumulo.Tipo = TERMOLOG.Archivi.cl_Accumulo.E_TIPO.BOLLITORE Then
+            If Accumulo.Tipo = TERMOLOG.Archivi.cl_Accumulo.E_TIPO.Puffer Then
                 Dim Centrale As Archivi.cl_CentraleTermica = ClGlobal.edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(guidcentrale)
                 ' idgeneratore indexes both generatori_XML and generatori_DB, so the two lists
                 ' must stay aligned.
                 Dim generatore As TERMOLOG.Archivi.clGeneratoreBase_XML = Centrale.generatori_XML(idgeneratore)
                 Select Case Centrale.generatori_DB(idgeneratore).Categoria
 
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_BIOMASSA_E_PELLET
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         Dim g As Archivi.clGeneratore_Biomassa = generatore
                         g.boolHoAccumulo_2013 = True
                         g.GUID_ACCUMULO_2013 = Accumulo.GUID
@@ -313,24 +313,24 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
                     ' An electric generator cannot take a tank, so its link is cleared instead.
                     ' The tank itself has already been added above.
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIA_ELETTRICA
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                         MsgBox(My.Resources.Un_accumulo_non_può_essere_col, MsgBoxStyle.Information, My.Resources.Attenzione)
                         Dim g As Archivi.clGeneratore_EnergiaElettrica = generatore
                         g.boolHoAccumulo_2013 = False
                         g.GUID_ACCUMULO_2013 = ""
                         g.SalvaXML(Centrale.generatori_DB(idgeneratore).GUID_XML)
 
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_GAS_GASOLIO_GPL
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         Dim g As Archivi.clGeneratore_Gas_CombustibileFossile = generatore
                         g.boolHoAccumulo_2013 = True
                         g.GUID_ACCUMULO_2013 = Accumulo.GUID
                         g.SalvaXML(Centrale.generatori_DB(idgeneratore).GUID_XML)
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICHE_A_GAS_ACQUA_ACQUA
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         Dim g As Archivi.clPompaDiCalore = generatore
                         g.boolHoAccumulo_2013 = True
                         g.GUID_ACCUMULO_2013 = Accumulo.GUID
                         g.SalvaXML(Centrale.generatori_DB(idgeneratore).GUID_XML)
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         Dim g As Archivi.clCogeneratori = generatore
                         g.boolHoAccumulo_2013 = True
                         g.GUID_ACCUMULO_2013 = Accumulo.GUID

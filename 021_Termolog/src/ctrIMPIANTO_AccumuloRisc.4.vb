@@ -69,7 +69,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         chkConoscoDim.Checked = Accumulo.ConoscoDim
         txtKboll.TextBox.Value = Accumulo.Kboll
 
-        If Accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
+        If Accumulo.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
             ' For the ACS service this clamps the value on the Accumulo object itself, not only on
             ' screen. The stored Teta_s is therefore changed just by showing the control.
             If Accumulo.Teta_s > 26 Then Accumulo.Teta_s = 26
@@ -102,7 +102,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
 
         'Seleziono zona di competenza
         Select Case cmbUbicazioneAccumulo.Text
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Zona_climatizzata)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato)
                 If Accumulo.ID_ZR > 0 Then
                     For Each element As clElementoComboInfoAggiuntiva In cmbZonaCompetenza.Items
                         If element.InfoAggiuntiva = Accumulo.ID_ZR Then
@@ -124,7 +124,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                         Next
                     End If
                 End If
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Zona_non_climatizzata)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato)
                 For Each element As clElementoComboInfoAggiuntiva In cmbZonaCompetenza.Items
                     If element.InfoAggiuntiva = Accumulo.ID_ZonaConfinante_2013 Then
                         cmbZonaCompetenza.SelectedItem = element
@@ -318,7 +318,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         Dim INITipo As clProprietaProgetto.TIPO_ZONE
 
         Select Case cmbUbicazioneAccumulo.Text
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Zona_climatizzata)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato)
 
                 Dim i As Short
                 ' Zone collections are read from index 1 up to and including their count.
@@ -355,7 +355,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 Next
 
 
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Zona_non_climatizzata)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato)
                 Dim k As Short
                 For k = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
 
@@ -391,16 +391,16 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         cmbZonaCompetenza.Enabled = True
 
         Select Case cmbUbicazioneAccumulo.Text
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Zona_climatizzata)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato)
                 CaricaComboZonaCompetenza()
                 lblZonaCompetenza.Text = My.Resources.Zona_climatizzata_di_competenz
 
 
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Zona_non_climatizzata)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato)
                 CaricaComboZonaCompetenza()
                 lblZonaCompetenza.Text = My.Resources.Zona_non_climatizzata
 
-            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Volumi_interni_non_controllati), cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Volumi_esterni_all_ubicazione)
+            Case cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Ambiente_Non_Climatizzato), cl_Accumulo.DaEnumAString_Ubicazione_2013(cl_Accumulo.E_UBICAZIONE.Esterno)
                 ' These locations take no zone, so any earlier choice is cleared before the combo
                 ' is disabled.
                 cmbZonaCompetenza.SelectedIndex = -1

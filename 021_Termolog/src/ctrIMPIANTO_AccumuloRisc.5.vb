@@ -19,7 +19,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         Me.cmb2014_SIC.Visible = False
         Dim haSC As Boolean = False
         Select Case Me.cmb2014_Servizio.Text
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CALDAIA)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                 ' The selectors are enabled only while the service combo itself is enabled, so a
                 ' read-only panel stays read-only whatever service is shown.
                 If (Me.cmb2014_Servizio.Enabled) Then
@@ -29,14 +29,14 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 Me.lblTeta_s.Text = My.Resources.Temperatura_media_acqua_serbat0
                 Me.lblTeta_s2.Text = My.Resources.Temperatura_media_acqua_serbat1
 
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CALDAIA_POMPADICALORE)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
                 If (Me.cmb2014_Servizio.Enabled) Then
                     Me.cmb2014_SIW.Enabled = True
                 End If
                 haSC = False
                 Me.lblTeta_s.Text = My.Resources.Temperatura_media_acqua_serbat1
                 Me.lblTeta_s2.Text = My.Resources.Temperatura_media_acqua_serbat
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CALDAIA_POMPADICALORE_GAS)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW)
                 If (Me.cmb2014_Servizio.Enabled) Then
                     Me.cmb2014_SIH.Enabled = True
                     Me.cmb2014_SIW.Enabled = True
@@ -45,7 +45,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 Me.lblTeta_s2.Text = My.Resources.Temperatura_media_acqua_serbat1
                 haSC = True
 
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.IBRIDA_CALDAIA_POMPADICALORE)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
                 If (Me.cmb2014_Servizio.Enabled) Then
                     Me.cmb2014_SIH.Enabled = True
                     Me.cmb2014_SIW.Enabled = True
@@ -56,7 +56,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                 haSC = True
                 Me.Label9.Visible = True
                 Me.cmb2014_SIC.Visible = True
-            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.POMPADICALORE_GEOTERMICA)
+            Case TERMOLOG.Archivi.cl_CentraleTermica.Servizio_DaEnum_aString(TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                 If (Me.cmb2014_Servizio.Enabled) Then
                     Me.cmb2014_SIC.Enabled = True
                 End If
@@ -73,7 +73,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
         End Select
         ' This is evaluated for every service, including text that matches no case. The panel
         ' shows only for an VOLANO_INERZIALE_E_BC tank in a project where IsLombardia is true.
-        Me.Panelmgm.Visible = (Me.Accumulo.Tipo = Archivi.cl_Accumulo.E_TIPO.VOLANO_INERZIALE_E_BC) AndAlso progettoCorrente.IsLombardia
+        Me.Panelmgm.Visible = (Me.Accumulo.Tipo = Archivi.cl_Accumulo.E_TIPO.Puffer) AndAlso progettoCorrente.IsLombardia
 
         ' Only the two services that set haSC to True, CALDAIA_POMPADICALORE_GAS and
         ' IBRIDA_CALDAIA_POMPADICALORE, enable the second temperature. Geothermal and any

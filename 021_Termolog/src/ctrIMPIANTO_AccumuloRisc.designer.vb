@@ -140,8 +140,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtVolumeAccumulo.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtVolumeAccumulo, "txtVolumeAccumulo")
         Me.txtVolumeAccumulo.Name = "txtVolumeAccumulo"
-        Me.txtVolumeAccumulo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtVolumeAccumulo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtVolumeAccumulo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtVolumeAccumulo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtVolumeAccumulo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVolumeAccumulo.ValoreMaxValidazione = 0R
         Me.txtVolumeAccumulo.ValoreMinValidazione = 0R
@@ -198,8 +198,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtFi.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtFi, "txtFi")
         Me.txtFi.Name = "txtFi"
-        Me.txtFi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtFi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtFi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtFi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtFi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtFi.ValoreMaxValidazione = 0R
         Me.txtFi.ValoreMinValidazione = 0R
@@ -270,8 +270,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtH.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtH, "txtH")
         Me.txtH.Name = "txtH"
-        Me.txtH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtH.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtH.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtH.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtH.ValoreMaxValidazione = 0R
         Me.txtH.ValoreMinValidazione = 0R
@@ -297,8 +297,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtLambda_s.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtLambda_s, "txtLambda_s")
         Me.txtLambda_s.Name = "txtLambda_s"
-        Me.txtLambda_s.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtLambda_s.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtLambda_s.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtLambda_s.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtLambda_s.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtLambda_s.ValoreMaxValidazione = 0R
         Me.txtLambda_s.ValoreMinValidazione = 0R
@@ -324,8 +324,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtds.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtds, "txtds")
         Me.txtds.Name = "txtds"
-        Me.txtds.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtds.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtds.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtds.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtds.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtds.ValoreMaxValidazione = 0R
         Me.txtds.ValoreMinValidazione = 0R
@@ -346,8 +346,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtSs.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtSs, "txtSs")
         Me.txtSs.Name = "txtSs"
-        Me.txtSs.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtSs.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtSs.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtSs.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtSs.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtSs.ValoreMaxValidazione = 0R
         Me.txtSs.ValoreMinValidazione = 0R
@@ -464,8 +464,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtVbu.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtVbu, "txtVbu")
         Me.txtVbu.Name = "txtVbu"
-        Me.txtVbu.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtVbu.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtVbu.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtVbu.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtVbu.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtVbu, resources.GetString("txtVbu.ToolTip"))
         Me.txtVbu.ValoreMaxValidazione = 0R
@@ -676,8 +676,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtTeta_s.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTeta_s, "txtTeta_s")
         Me.txtTeta_s.Name = "txtTeta_s"
-        Me.txtTeta_s.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtTeta_s.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtTeta_s.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtTeta_s.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtTeta_s.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTeta_s.ValoreMaxValidazione = 0R
         Me.txtTeta_s.ValoreMinValidazione = 0R
@@ -688,8 +688,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtTeta_s2.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTeta_s2, "txtTeta_s2")
         Me.txtTeta_s2.Name = "txtTeta_s2"
-        Me.txtTeta_s2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtTeta_s2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtTeta_s2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtTeta_s2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtTeta_s2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTeta_s2.ValoreMaxValidazione = 0R
         Me.txtTeta_s2.ValoreMinValidazione = 0R
@@ -722,8 +722,8 @@ Partial Class ctrIMPIANTO_AccumuloRisc
         Me.txtmgm.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtmgm, "txtmgm")
         Me.txtmgm.Name = "txtmgm"
-        Me.txtmgm.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico1
-        Me.txtmgm.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.IlNumeroOriginale
+        Me.txtmgm.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
+        Me.txtmgm.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtmgm.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtmgm.ValoreMaxValidazione = 0R
         Me.txtmgm.ValoreMinValidazione = 0R

@@ -65,7 +65,7 @@ Public Class ctrIMPIANTO_UTA
         cmbRecuperoCalore_Scelta.Items.Add("Efficienza nominale")
         cmbRecuperoCalore_Scelta.Items.Add("Rendimenti secondo UNI EN 308")
 
-        Archivi.Globale.FillComboWithEnum(cmbTipoUm, Archivi.cl_UTA.E_TIPO_UMIDIFICAZIONE.ADIABATICA)
+        Archivi.Globale.FillComboWithEnum(cmbTipoUm, Archivi.cl_UTA.E_TIPO_UMIDIFICAZIONE.Ugelli)
 
         DataListener = New RensaTra.Controlli.DataChangeListener
         DataListener.RegistraControllo(ExpandablePanel1)
@@ -143,12 +143,12 @@ Public Class ctrIMPIANTO_UTA
 
         cmb2014_Servizio.BeginUpdate()
         cmb2014_Servizio.Items.Clear()
-        cmb2014_Servizio.Items.Add(Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC))
+        cmb2014_Servizio.Items.Add(Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.H))
         ' The cooling and heating+cooling services are listed only when the project is not flagged
         ' as without a cooling plant. In that case heating is the only choice.
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-            cmb2014_Servizio.Items.Add(Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.COND))
-            cmb2014_Servizio.Items.Add(Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_COND))
+            cmb2014_Servizio.Items.Add(Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.C))
+            cmb2014_Servizio.Items.Add(Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.HC))
         End If
         cmb2014_Servizio.EndUpdate()
         ' Defaults to heating and fires the service handler. Mostra then replaces this with the
@@ -303,21 +303,21 @@ Public Class ctrIMPIANTO_UTA
             ' Matched on the displayed text, so the combo items must be exactly the strings from
             ' Servizio_DaEnum_aString. If the text matches no case, no system is required.
             Select Case cmb2014_Servizio.Text
-                Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC)
+                Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.H)
                     If cmb2014_SIH.SelectedIndex = -1 Then
                         MsgBox(My.Resources.E_necessario_selezionare_il_si2, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                         cmb2014_SIH.Focus()
                         Return False
                     End If
 
-                Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.COND)
+                Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.C)
                     If cmb2014_SIC.SelectedIndex = -1 Then
                         MsgBox(My.Resources.E_necessario_selezionare_il_si3, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                         cmb2014_SIC.Focus()
                         Return False
                     End If
 
-                Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_COND)
+                Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.HC)
                     If cmb2014_SIH.SelectedIndex = -1 Then
                         MsgBox(My.Resources.E_necessario_selezionare_il_si2, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                         cmb2014_SIH.Focus()
@@ -336,16 +336,16 @@ Public Class ctrIMPIANTO_UTA
         ' Only the GUID for the chosen service is written. For heating only GUID_SI_H changes and
         ' GUID_SI_C keeps its previous value, and the reverse for cooling.
         Select Case cmb2014_Servizio.Text
-            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC)
-                UTA.Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.RISC
+            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.H)
+                UTA.Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.H
                 UTA.GUID_SI_H = SistemiImpiantistici_H_Aria.Item(cmb2014_SIH.SelectedIndex).GUID
 
-            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.COND)
-                UTA.Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.COND
+            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.C)
+                UTA.Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.C
                 UTA.GUID_SI_C = SistemiImpiantistici_C_Aria.Item(cmb2014_SIC.SelectedIndex).GUID
 
-            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_COND)
-                UTA.Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_COND
+            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.HC)
+                UTA.Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.HC
                 UTA.GUID_SI_H = SistemiImpiantistici_H_Aria.Item(cmb2014_SIH.SelectedIndex).GUID
                 UTA.GUID_SI_C = SistemiImpiantistici_C_Aria.Item(cmb2014_SIC.SelectedIndex).GUID
 
@@ -642,15 +642,15 @@ Public Class ctrIMPIANTO_UTA
         PanelRiscaldamento.Enabled = False
         PanelRaffrescamento.Enabled = False
         Select Case cmb2014_Servizio.Text
-            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC)
+            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.H)
                 Me.cmb2014_SIH.Enabled = True
                 PanelRiscaldamento.Enabled = True
 
-            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.COND)
+            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.C)
                 Me.cmb2014_SIC.Enabled = True
                 PanelRaffrescamento.Enabled = True
 
-            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_COND)
+            Case Archivi.cl_UTA.Servizio_DaEnum_aString(Archivi.cl_UTA.E_SERVIZIO_UTA.HC)
                 Me.cmb2014_SIH.Enabled = True
                 Me.cmb2014_SIC.Enabled = True
                 PanelRiscaldamento.Enabled = True

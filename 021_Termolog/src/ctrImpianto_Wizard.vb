@@ -192,7 +192,7 @@ Public Class ctrImpianto_Wizard
                 ' The loop runs backwards so RemoveAt does not shift entries still to be visited.
                 ' Accessory substitutions are removed before the scenario itself.
                 For i As Integer = ii To 0 Step -1
-                    If mScenari(i).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.eREN_impiantoRISC_ACS OrElse mScenari(i).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.eREN_impiantoRISC Then
+                    If mScenari(i).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse mScenari(i).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 Then
                         mScenari(i).Remove_Sostituzioni_Con_File_accessori(pEdificio)
                         mScenari.RemoveAt(i)
                     End If
@@ -205,7 +205,7 @@ Public Class ctrImpianto_Wizard
                     mScenari.Carica(True, "")
                     Dim jj As Integer = mScenari.Count - 1
                     For j As Integer = jj To 0 Step -1
-                        If mScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.eREN_impiantoRISC_ACS OrElse mScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.eREN_impiantoRISC Then
+                        If mScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 OrElse mScenari(j).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN3 Then
                             mScenari(j).Remove_Sostituzioni_Con_File_accessori(pEdificio)
                             mScenari.RemoveAt(j)
                         End If
@@ -223,7 +223,7 @@ Public Class ctrImpianto_Wizard
 
         'cancella le zone riscaldate
         Dim newzone As New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFolderTemp, False)
-        newzone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ePerRiferimCentraleTermica_e_EdificioMultiplo, pEdificio, "", False, False, False)
+        newzone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, pEdificio, "", False, False, False)
         For Each zRisc As clZonaRiscaldata_11300 In newzone
             ' Branches are cleared only for services that exist and are not excluded.
             If Not escludih AndAlso Not pProgettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013 Then zRisc.Ramificazioni_H.Clear()
@@ -244,18 +244,18 @@ Public Class ctrImpianto_Wizard
         For i As Integer = pEdificio.CentraliTermiche.Count - 1 To 0 Step -1
             Dim dacanc As Boolean = True
             Select Case pEdificio.CentraliTermiche(i).Servizio
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.slot_Riscaldamento
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     If escludih Then
                         dacanc = False
                     End If
                     If pEdificio.CentraliTermiche(i).GuidIbrida <> "" AndAlso dacanc Then
                         paramDeleteGENH.Add(pEdificio.CentraliTermiche(i).GuidIbrida)
                     End If
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.slot_acqua_calda_sanitaria
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     If escludiw Then
                         dacanc = False
                     End If
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.slot_RAFF
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     If escludic Then
                         dacanc = False
                     End If
@@ -263,7 +263,7 @@ Public Class ctrImpianto_Wizard
                         dacanc = False
                         paramDeleteGENC.Add(pEdificio.CentraliTermiche(i).GUID_SI_C)
                     End If
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.xNonAssegnato  'non dovrebbe esistere
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NC  'non dovrebbe esistere
                     If escludih Then
                         dacanc = False
                     End If

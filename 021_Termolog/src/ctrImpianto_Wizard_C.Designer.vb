@@ -93,7 +93,7 @@ Partial Class ctrImpianto_Wizard_C
         Me.txtMillesimi.Name = "txtMillesimi"
         Me.txtMillesimi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtMillesimi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtMillesimi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Freenumeric
+        Me.txtMillesimi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtMillesimi.ValoreMaxValidazione = 0.0R
         Me.txtMillesimi.ValoreMinValidazione = 0.0R
         '
@@ -359,7 +359,7 @@ Partial Class ctrImpianto_Wizard_C
         Me.txtAnnoC.Name = "txtAnnoC"
         Me.txtAnnoC.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numerico
         Me.txtAnnoC.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtAnnoC.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Freenumeric
+        Me.txtAnnoC.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAnnoC.ValoreMaxValidazione = 0.0R
         Me.txtAnnoC.ValoreMinValidazione = 0.0R
         '

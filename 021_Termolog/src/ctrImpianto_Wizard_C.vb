@@ -173,7 +173,7 @@ Public Class ctrImpianto_Wizard_C
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next
         Dim frm As New ArchiviUI.frmGeneratoriNew(True,
-                                                  ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_CALORE,
+                                                  ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE,
                                                   TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ARIA,
                                                   False, False, Nothing, False)
         frm.SoloRaffrescamento = True
@@ -207,7 +207,7 @@ Public Class ctrImpianto_Wizard_C
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
         Dim frm As New ArchiviUI.frmGeneratoriNew(True,
-                                                  ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_CALORE,
+                                                  ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE,
                                                   TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ARIA,
                                                   False, False, Nothing, False)
         frm.SoloRaffrescamento = True
@@ -234,7 +234,7 @@ Public Class ctrImpianto_Wizard_C
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         On Error Resume Next
         Dim frm As New ArchiviUI.frmGeneratoriNew(True,
-                                                  ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_CALORE,
+                                                  ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE,
                                                   TERMOLOG.Archivi.Elementi.Generatore.E_FLUIDO.ACQUA,
                                                   False, False, Nothing, False)
 
@@ -280,7 +280,7 @@ Public Class ctrImpianto_Wizard_C
             ' The branch has already been added, so the count includes it. The first branch of a
             ' zone gets the name for 1.
             .Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count,
-                                                                      TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv)
+                                                                      TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             .boolAttiva_2013 = attivo
 
 
@@ -294,8 +294,8 @@ Public Class ctrImpianto_Wizard_C
 
             Select Case TipoRam_IDRO
                 Case TIPO_IDRONICO.PANNELLO
-                    .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.PANNELLO
-                    .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.BOCCHETTA_1
+                    .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_pavimento
+                    .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore
                     TerminaleC.Esponente_curva = 1.1
                     TerminaleC.Potenza_termica_nominale = 80
                     ' ΔT = 26 minus the mean fluid temperature, with 26 being the same indoor
@@ -306,14 +306,14 @@ Public Class ctrImpianto_Wizard_C
                     TerminaleC.CoeffMolt = ZR.SupUtile '--- Tipologia Termorisc = PB - EMISSIONE DATA DAL VALORE DI B
                     TerminaleC.Fi_des = TerminaleC.Fi_primo_des * TerminaleC.CoeffMolt
 
-                    TerminaleC.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.RAFFR, 26)
+                    TerminaleC.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, 26)
 
                     .Fi_des = TerminaleC.Fi_des
                     .coll_TerminaliEmissione.Add(TerminaleC)
 
                 Case TIPO_IDRONICO.FANCOIL
-                    .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.FANCOIL
-                    .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.BOCCHETTA_2
+                    .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici
+                    .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
                     TerminaleC.Esponente_curva = 1.0 '--- Tipologia Termorisc = PC - EMISSIONE RICAVATA A PARTIRE DA B
                     TerminaleC.boolRicavaB = True
 
@@ -328,7 +328,7 @@ Public Class ctrImpianto_Wizard_C
                     ' For example, a zone of 100 m² gets Fi_des = 65 × 100 = 6500.
                     TerminaleC.Fi_des = TerminaleC.Fi_primo_des * TerminaleC.CoeffMolt
 
-                    TerminaleC.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.RAFFR, 26)
+                    TerminaleC.Calcola(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, 26)
 
                     .Fi_des = TerminaleC.Fi_des
                     .coll_TerminaliEmissione.Add(TerminaleC)
@@ -372,9 +372,9 @@ Public Class ctrImpianto_Wizard_C
 
 
         Dim SI_C As New TERMOLOG.Archivi.cl_SistemaImpiantistico_C(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IDRONICO)
-        SI_C.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv)
+        SI_C.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
         SI_C.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(pEdificio,
-                                                                              TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv,
+                                                                              TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H,
                                                                               Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IDRONICO)
         ' The checkbox is enabled only for centralised cooling, so this flag is False otherwise.
         SI_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
@@ -442,11 +442,11 @@ Public Class ctrImpianto_Wizard_C
         If Not attivaZona Then Return False
 
 
-        Dim SI_C As New TERMOLOG.Archivi.cl_SistemaImpiantistico_C(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.VENTILAZIONE)
-        SI_C.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv)
+        Dim SI_C As New TERMOLOG.Archivi.cl_SistemaImpiantistico_C(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        SI_C.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
         SI_C.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(pEdificio,
-                                                                              TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv,
-                                                                              Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.VENTILAZIONE)
+                                                                              TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H,
+                                                                              Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         SI_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         IDRamificazione = SI_C.GUID
         pEdificio.SistemiImpiantistici_C.Add(SI_C)
@@ -460,14 +460,14 @@ Public Class ctrImpianto_Wizard_C
             ZR.Ramificazioni_C.Add(New TERMOLOG.Archivi.cl_Ramificazione_C(IDRamificazione))
             With ZR.Ramificazioni_C(ZR.Ramificazioni_C.Count - 1)
                 .Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count,
-                                                                          TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv)
+                                                                          TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = attivaZona
 
                 ' Air and direct systems use the BOCCHETTA terminal. That is the terminal
                 ' Registra_GENERAZIONE_C resizes from the generator power, while hydronic panel
                 ' and fan-coil branches are left alone.
-                .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.BOCCHETTA
-                .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.BOCCHETTA_2
+                .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette
+                .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
 
                 .DeltaTeta_des = TERMOLOG.Archivi.cl_Ramificazione_C.Calcola_DetaTetaDes(.Teta_f_des,
                                                                                          .Teta_r_des,
@@ -503,9 +503,9 @@ Public Class ctrImpianto_Wizard_C
         If Not attivaZona Then Return False
 
         Dim SI_C As New TERMOLOG.Archivi.cl_SistemaImpiantistico_C(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.DIRETTO)
-        SI_C.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv)
+        SI_C.Codice = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
         SI_C.Nome = TERMOLOG.Archivi.cl_SistemaImpiantistico.CreaNome_Default(pEdificio,
-                                                                              TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv,
+                                                                              TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H,
                                                                               Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.DIRETTO)
         SI_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         IDRamificazione = SI_C.GUID
@@ -521,12 +521,12 @@ Public Class ctrImpianto_Wizard_C
             ZR.Ramificazioni_C.Add(New TERMOLOG.Archivi.cl_Ramificazione_C(IDRamificazione))
             With ZR.Ramificazioni_C(ZR.Ramificazioni_C.Count - 1)
                 .Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count,
-                                                                          TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv)
+                                                                          TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
 
                 .boolAttiva_2013 = attivaZona
 
-                .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.BOCCHETTA
-                .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.BOCCHETTA_2
+                .cmbTerminaleErogazione = TERMOLOG.Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette
+                .cmbCategorieTerminali = Archivi.cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
                 .DeltaTeta_des = TERMOLOG.Archivi.cl_Ramificazione_C.Calcola_DetaTetaDes(.Teta_f_des,
                                                                                          .Teta_r_des,
                                                                                          ZR.TempIntRaffrescamento)
@@ -564,7 +564,7 @@ Public Class ctrImpianto_Wizard_C
             ' Otherwise a new cooling plant is created and named from the current plant count.
             CT = New TERMOLOG.Archivi.cl_CentraleTermica
             SettaRipartizione(CT)
-            CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
             CT.Nome = TERMOLOG.Archivi.cl_CentraleTermica.CreaNome_Default(pEdificio.CentraliTermiche.Count)
             CT.GUID_SI_C = pEdificio.SistemiImpiantistici_C(pEdificio.SistemiImpiantistici_C.Count - 1).GUID
             CT.bool31 = False
@@ -586,8 +586,8 @@ Public Class ctrImpianto_Wizard_C
             ''---- inizializzo Generatore, gradi ore e parametri climatici relativi al generatore in esame
             gen = New TERMOLOG.Archivi.clPompaDiCalore(pFolderTemp,
                                                          GUID_CENTRALE,
-                                                         TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE,
-                                                         Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
+                                                         TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE,
+                                                         Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
             gen.CodiceCatastoRegionaleImpiantiTermici = targa
             With gen
                 .NomeGeneratore &= "_" & nGeneratore.ToString
@@ -602,7 +602,7 @@ Public Class ctrImpianto_Wizard_C
 
                 ' These are set after CaricaDaXML and the archive import, so the saved generator
                 ' ends with the cooling service and default cooling temperatures.
-                .Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                .Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 .RAFF_SettaTemperatureDefault()
 
                 .boolUtilizzaPerAPE = True
@@ -634,7 +634,7 @@ Public Class ctrImpianto_Wizard_C
                     ' This covers every active BOCCHETTA branch in every zone, including branches
                     ' of systems registered earlier in the same run. The value left is the one
                     ' from the last generator that reaches this loop.
-                    If ZR.Ramificazioni_C(Zona).boolAttiva_2013 AndAlso ZR.Ramificazioni_C(Zona).cmbTerminaleErogazione = Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.BOCCHETTA Then
+                    If ZR.Ramificazioni_C(Zona).boolAttiva_2013 AndAlso ZR.Ramificazioni_C(Zona).cmbTerminaleErogazione = Archivi.cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette Then
                         'MODIFICA 27/11/2018 ANALISI TRASMITTANZA
                         ZR.Ramificazioni_C(Zona).conoscoDato_Fi_des = True
                         ' Pn is scaled by 1000, so Pn 3.5 gives Fi_des 3500.
@@ -660,7 +660,7 @@ Public Class ctrImpianto_Wizard_C
         ' filter.
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate(pProgettoCorrente, pFolderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.EDIFICIO_RAFFRESCAMENTO, pEdificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, pEdificio, "", False, False, False)
         End If
 
         Dim nGeneratore As Integer = 0
@@ -725,9 +725,9 @@ Public Class ctrImpianto_Wizard_C
         Dim gen As TERMOLOG.Archivi.Elementi.Generatore
         For i As Integer = 0 To Generatori.Count - 1
             gen = Generatori(i)
-            If gen.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.CLIMA_INVERNO AndAlso
-                gen.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.CLIMA_INV_SAN AndAlso
-                gen.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.CLIMA_ESTATE Then
+            If gen.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO AndAlso
+                gen.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS AndAlso
+                gen.Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO Then
                 Continue For
             End If
             If gen.SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BI_TUBO Then
@@ -778,7 +778,7 @@ Public Class ctrImpianto_Wizard_C
         On Error Resume Next
 
         CT.RipartisciImpianto = chkRipartisci.Checked
-        CT.TipoRipartizioneImpianto = TERMOLOG.Archivi.clProgetto.E_RIPARTIZIONE_IMPIANTO.CALCOLO_AUTOMATICO_METODO_CENED
+        CT.TipoRipartizioneImpianto = TERMOLOG.Archivi.clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_superficie_disperdente
         ' txtMillesimi starts at 1000 in New_Load.
         CT.ValoreRipartizioneImpianto = CDbl(txtMillesimi.Value)
 
@@ -984,11 +984,11 @@ Public Class ctrImpianto_Wizard_C
                 Dim Z11300 As New TERMOLOG.Archivi.Edificio.clZonaRiscaldata_11300(pProgettoCorrente, pFolderTemp)
                 Z11300.readFromDB(Nothing, CInt(pProgettoCorrente.IstanzaProprieta.gb_Zone(i).id), True, False)
                 For Each locale As TERMOLOG.Archivi.Edificio.clLocale_11300 In Z11300.collLocali
-                    Dim servizio = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.VENTILAZIONE_INVERNO)
+                    Dim servizio = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     If servizio.boolVentilazioneMeccanica Then
                         Dim ptr = servizio.PortataDiretta.PortataMeccanica
 
-                        If ptr.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CANALIZZATA Then
+                        If ptr.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                         End If
                     End If
 
@@ -996,7 +996,7 @@ Public Class ctrImpianto_Wizard_C
                     If servizio.boolVentilazioneMeccanica Then
                         Dim ptr = servizio.PortataDiretta.PortataMeccanica
 
-                        If ptr.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CANALIZZATA Then
+                        If ptr.cmbTipologiaVentilazione = TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                             PanelAriaCanalizzata.Enabled = True
                         End If
                     End If
@@ -1019,9 +1019,9 @@ Public Class ctrImpianto_Wizard_C
         End If
 
 
-        CtrElencoZoneDiretto.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv
-        CtrElencoZoneAriaCanalizzata.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv
-        CtrElencoZoneIdronico.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ClimaInv
+        CtrElencoZoneDiretto.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
+        CtrElencoZoneAriaCanalizzata.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
+        CtrElencoZoneIdronico.Servizio = TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
         CtrElencoZoneDiretto.New_Load()
         CtrElencoZoneAriaCanalizzata.New_Load()

@@ -173,7 +173,7 @@ Public Class ctrImpianto_Wizard_C_New
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next
-        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
+        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
         MyFrm.SoloRaffrescamento = True
         MyFrm.StoSelezionandoGeneratore = True
 
@@ -200,7 +200,7 @@ Public Class ctrImpianto_Wizard_C_New
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
-        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
+        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False)
         MyFrm.SoloRaffrescamento = True
         MyFrm.StoSelezionandoGeneratore = True
 
@@ -225,7 +225,7 @@ Public Class ctrImpianto_Wizard_C_New
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         On Error Resume Next
-        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE, Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False)
+        Dim MyFrm As New frmGeneratoriNew(True, frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False)
         MyFrm.StoSelezionandoGeneratore = True
         If modalitàPDCRevIdro Then
             MyFrm.SoloRaffrescamento = False
@@ -321,7 +321,7 @@ Public Class ctrImpianto_Wizard_C_New
         With Ram_C
             ' Called after the branch is added, so the count already includes it. For example, the
             ' first branch is named with count 1.
-            .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+            .Nome = cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_C.Count, E_SINGOLO_SERVIZIO.C)
             .boolAttiva_2013 = attivo
             Dim Terminali As New cl_Ramificazione_TerminaleEmissione
 
@@ -334,8 +334,8 @@ Public Class ctrImpianto_Wizard_C_New
             'Qua setto i valori di default
             Select Case TipoRam_IDRO
                 Case TIPO_IDRONICO.PANNELLO
-                    .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.SCELTO_AUTOMATICAMENTE
-                    .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.RADIANTI
+                    .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_pavimento
+                    .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_privi_di_ventilatore
                     'Qui inizializzo il terminale
                     Terminali.Esponente_curva = 1.1
                     Terminali.Potenza_termica_nominale = 80
@@ -346,12 +346,12 @@ Public Class ctrImpianto_Wizard_C_New
                     Terminali.Fi_des = Terminali.Fi_primo_des * Terminali.CoeffMolt
                     ' This uses the same 26 as the temperature difference above; change both
                     ' together.
-                    Terminali.Calcola(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, 26)
+                    Terminali.Calcola(ClGlobal.E_SERVIZIO.C, 26)
                     .Fi_des = Terminali.Fi_des
                     .coll_TerminaliEmissione.Add(Terminali)
                 Case TIPO_IDRONICO.FANCOIL
-                    .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.GENERICO
-                    .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.FANCOIL
+                    .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Ventilconvettori_idronici
+                    .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
                     'Qui inizializzo il terminale
                     Terminali.Esponente_curva = 1
                     Terminali.boolRicavaB = True
@@ -365,7 +365,7 @@ Public Class ctrImpianto_Wizard_C_New
                     ' The per-area output is scaled by the zone's useful area. For example, 65 ×
                     ' 80 m² = 5200.
                     Terminali.Fi_des = Terminali.Fi_primo_des * Terminali.CoeffMolt
-                    Terminali.Calcola(ClGlobal.E_SERVIZIO.RAFFRESCAMENTO, 26)
+                    Terminali.Calcola(ClGlobal.E_SERVIZIO.C, 26)
 
                     .Fi_des = Terminali.Fi_des
                     .coll_TerminaliEmissione.Add(Terminali)
@@ -422,8 +422,8 @@ Public Class ctrImpianto_Wizard_C_New
         SiP = ""
 
         SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
-        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.C)
+        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.C, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         SI_Riscaldamento_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         ' Index 0 is Tabellare, 1 is Analitico and 2 is Misto. For Misto only the detailed flag is
         ' set, and boolTabellareIdronico keeps the value the constructor gave it.
@@ -513,8 +513,8 @@ Public Class ctrImpianto_Wizard_C_New
         SiP = ""
 
         SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
-        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.C)
+        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.C, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         SI_Riscaldamento_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         SiP = SI_Riscaldamento_C.GUID
 
@@ -536,12 +536,12 @@ Public Class ctrImpianto_Wizard_C_New
             Zona.Ramificazioni_C.Add(New cl_Ramificazione_C(SiP))
             With Zona.Ramificazioni_C(Zona.Ramificazioni_C.Count - 1)
 
-                .Nome = cl_Ramificazione.CreaNome_Default(Zona.Ramificazioni_C.Count, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+                .Nome = cl_Ramificazione.CreaNome_Default(Zona.Ramificazioni_C.Count, E_SINGOLO_SERVIZIO.C)
                 .boolAttiva_2013 = Attivo
                 ' Ducted-air and split branches both use FANCOIL_MANDATA, the value
                 ' Registra_GENERAZIONE_C looks for when it sets Fi_des.
-                .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.FANCOIL_MANDATA
-                .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.FANCOIL
+                .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette
+                .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
                 .DeltaTeta_des = cl_Ramificazione_C.Calcola_DetaTetaDes(.Teta_f_des, .Teta_r_des, Zona.TempIntRaffrescamento)
             End With
         Next
@@ -579,9 +579,9 @@ Public Class ctrImpianto_Wizard_C_New
 
         SiP = ""
 
-        SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
-        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
-        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Split)
+        SI_Riscaldamento_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
+        SI_Riscaldamento_C.Codice = cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.C)
+        SI_Riscaldamento_C.Nome() = cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, E_SINGOLO_SERVIZIO.C, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
         SI_Riscaldamento_C.RipartizioneAutomaticaCENED = chkRipartisci.Checked
         SiP = SI_Riscaldamento_C.GUID
 
@@ -597,10 +597,10 @@ Public Class ctrImpianto_Wizard_C_New
             Zona.Ramificazioni_C.Add(New cl_Ramificazione_C(SiP))
             With Zona.Ramificazioni_C(Zona.Ramificazioni_C.Count - 1)
 
-                .Nome = cl_Ramificazione.CreaNome_Default(Zona.Ramificazioni_C.Count, E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+                .Nome = cl_Ramificazione.CreaNome_Default(Zona.Ramificazioni_C.Count, E_SINGOLO_SERVIZIO.C)
                 .boolAttiva_2013 = Attivo
-                .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.FANCOIL_MANDATA
-                .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.FANCOIL
+                .cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette
+                .cmbCategorieTerminali = cl_Ramificazione_C.E_CATEGORIE_TERMINALI.Terminali_ad_acqua_o_ad_espansione_diretta_con_ventilatore
                 .DeltaTeta_des = cl_Ramificazione_C.Calcola_DetaTetaDes(.Teta_f_des, .Teta_r_des, Zona.TempIntRaffrescamento)
                 ' Split branches start with a known Fi_des of 1000. A generator registered
                 ' afterwards replaces it with its own power.
@@ -634,7 +634,7 @@ Public Class ctrImpianto_Wizard_C_New
         Else
             CT = New cl_CentraleTermica
             SettaRipartizione(CT)
-            CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
             CT.Nome = cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
             ' Same rule as for a reused plant room: the last added system is taken as the one this
@@ -650,7 +650,7 @@ Public Class ctrImpianto_Wizard_C_New
         If idgeneratore > 0 Then
             Dim Cl_Importa As New clGeneratore_DB(folderTemp)
             nGeneratore += 1
-            Dim G As New Archivi.clPompaDiCalore(folderTemp, guidCT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ARIA, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
+            Dim G As New Archivi.clPompaDiCalore(folderTemp, guidCT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
             G.CodiceCatastoRegionaleImpiantiTermici = targa
             With G
                 .NomeGeneratore &= "_" & nGeneratore.ToString
@@ -662,7 +662,7 @@ Public Class ctrImpianto_Wizard_C_New
                 ' default temperatures are then set before saving, so they override both.
                 .CaricaDaXML(Cl_Importa.GUID_XML, guidCT)
                 ImportaDaArchivio_PompaCalore_Raffrescamento(G, CStr(idgeneratore), -1000)
-                .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 G.RAFF_SettaTemperatureDefault()
                 .boolUtilizzaPerAPE = True
                 .Locked = False
@@ -690,7 +690,7 @@ Public Class ctrImpianto_Wizard_C_New
             For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
                 For r As Integer = 0 To Zona.Ramificazioni_C.Count - 1
                     If Zona.Ramificazioni_C(r).boolAttiva_2013 Then
-                        If Zona.Ramificazioni_C(r).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.FANCOIL_MANDATA Then
+                        If Zona.Ramificazioni_C(r).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette Then
                             Zona.Ramificazioni_C(r).conoscoDato_Fi_des = True
                             Zona.Ramificazioni_C(r).Fi_des = G.Pn(False, False) * 1000
                         End If
@@ -710,7 +710,7 @@ Public Class ctrImpianto_Wizard_C_New
         ' When no zone collection was supplied, only zones active for cooling are loaded.
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New clCollezione_ZoneRiscaldate(prog, folderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.solo_AttiveRaffrescamento, ClGlobal.edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
         End If
         Dim nGeneratore As Integer = 0
 
@@ -759,13 +759,13 @@ Public Class ctrImpianto_Wizard_C_New
         For i As Integer = 0 To Generatori.Count - 1
             G = Generatori(i)
             Select Case G.Utilizzo
-                Case Archivi.Elementi.Generatore.E_UTILIZZO.BIOMASSA_ARIA,
+                Case Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO,
                      Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO,
-                     Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO_SOLARE
+                     Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO
                 Case Else
                     Continue For
             End Select
-            If Not (G.SistemaGenerazione = E_SISTEMA_GENERAZIONE.ARIA_CALDA) Then Continue For
+            If Not (G.SistemaGenerazione = E_SISTEMA_GENERAZIONE.ARIACALDA) Then Continue For
             If Not soloAria Then
                 If Generatori(i).Fluido = E_FLUIDO.ARIA Then Continue For
             Else
@@ -797,7 +797,7 @@ Public Class ctrImpianto_Wizard_C_New
 
         On Error Resume Next
         CT.RipartisciImpianto = chkRipartisci.Checked
-        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Millesimi    'RIPARTIZIONE IN MILLESIMI
+        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_millesimi_riscaldamento    'RIPARTIZIONE IN MILLESIMI
         ' Values are in thousandths; the default 1000 means the whole plant and 500 would mean
         ' half.
         CT.ValoreRipartizioneImpianto = CDbl(txtMillesimi.Text)
@@ -1001,15 +1001,15 @@ Public Class ctrImpianto_Wizard_C_New
                 For Each Locale As clLocale_11300 In ZR.collLocali
                     Dim s As clLocale_Ventilazione_Servizio
                     'qua si ve se è attivo Raff e Risc
-                    s = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estiva)
+                    s = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                     If s.boolVentilazioneMeccanica Then
-                        If s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Canalizzata Then
+                        If s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                         End If
                     End If
 
                     s = Locale.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                     If s.boolVentilazioneMeccanica Then
-                        If s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Canalizzata Then
+                        If s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                             PanelAriaCanalizzata.Enabled = True
                             CircuitoAErauloco = True
                         End If
@@ -1035,7 +1035,7 @@ Public Class ctrImpianto_Wizard_C_New
             PanelIdronico.Top = PanelAriaCanalizzata.Top
         End If
 
-        CtrSI_ScegliUI2.Servizio = E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+        CtrSI_ScegliUI2.Servizio = E_SINGOLO_SERVIZIO.C
         CtrSI_ScegliUI2.noSI = True
         CtrSI_ScegliUI2.New_Load()
         CtrSI_ScegliUI2.Enabled = True

@@ -93,9 +93,9 @@ Partial Class ctrImpianto_Wizard_H
         Me.txtMillesimi.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtMillesimi, "txtMillesimi")
         Me.txtMillesimi.Name = "txtMillesimi"
-        Me.txtMillesimi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Positivo
+        Me.txtMillesimi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtMillesimi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtMillesimi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DoppioStato
+        Me.txtMillesimi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtMillesimi.ValoreMaxValidazione = 0R
         Me.txtMillesimi.ValoreMinValidazione = 0R
         '
@@ -401,9 +401,9 @@ Partial Class ctrImpianto_Wizard_H
         Me.txtAnnoH.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtAnnoH, "txtAnnoH")
         Me.txtAnnoH.Name = "txtAnnoH"
-        Me.txtAnnoH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Positivo
+        Me.txtAnnoH.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtAnnoH.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
-        Me.txtAnnoH.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DoppioStato
+        Me.txtAnnoH.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAnnoH.ValoreMaxValidazione = 0R
         Me.txtAnnoH.ValoreMinValidazione = 0R
         '

@@ -299,7 +299,7 @@ Public Class ctrImpianto_Wizard_H
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnSelGenIdro.Click
         On Error Resume Next  'Per evitare un blocco Exception apparentemente non gestibile altrimenti
-        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NON_SPECIFICATO, Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
+        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI, Archivi.Elementi.Generatore.E_FLUIDO.ACQUA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
         ' In reversible mode with the option ticked, the dialog shows only reversible units and
         ' not heating-only ones.
         If modalitàPDCRev AndAlso chkUtilizzaXRaff1.Checked Then
@@ -336,15 +336,15 @@ Public Class ctrImpianto_Wizard_H
             ID_GenH_selezionato_idronico = SelGen.idSelezione
             nome_GenH_selezionato_idronico = cmbRisc_Idronico.Text
             Select Case SelGen.TipoSelezionato
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.CALDAIA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE
                     Tipo_GENH_selezionato_idronico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_CALDAIA
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
                     Tipo_GENH_selezionato_idronico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_POMPA_CALORE
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.RETE_TELERISCALDAMENTO_LOCALE_UTENZA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
                     Tipo_GENH_selezionato_idronico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_TELERISCALDAMENTO
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
                     Tipo_GENH_selezionato_idronico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_BIOMASSA
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.CHILLER
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
                     Tipo_GENH_selezionato_idronico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_CHILLER
             End Select
         End If
@@ -352,7 +352,7 @@ Public Class ctrImpianto_Wizard_H
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next  'Per evitare un blocco Exception apparentemente non gestibile altrimenti
-        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NON_SPECIFICATO, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
+        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI, Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
         SelGen.SoloRiscaldamento = True
         SelGen.ShowDialog()
 
@@ -376,15 +376,15 @@ Public Class ctrImpianto_Wizard_H
             ID_GenH_selezionato_aeraulico = SelGen.idSelezione
             nome_GenH_selezionato_aeraulico = cmbRisc_Aria.Text
             Select Case SelGen.TipoSelezionato
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.CALDAIA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE
                     Tipo_GENH_selezionato_aeraulico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_CALDAIA
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
                     Tipo_GENH_selezionato_aeraulico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_POMPA_CALORE
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.RETE_TELERISCALDAMENTO_LOCALE_UTENZA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
                     Tipo_GENH_selezionato_aeraulico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_TELERISCALDAMENTO
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
                     Tipo_GENH_selezionato_aeraulico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_BIOMASSA
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.CHILLER
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
                     Tipo_GENH_selezionato_aeraulico = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_CHILLER
             End Select
         End If
@@ -394,7 +394,7 @@ Public Class ctrImpianto_Wizard_H
         On Error Resume Next  'Per evitare un blocco Exception apparentemente non gestibile altrimenti
         ' The dialog opens filtered on biomass when the fireplace is ticked, and on heat pumps
         ' otherwise.
-        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, CType(IIf(chkCAM_H.Checked, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE), ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE), Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
+        Dim SelGen As New ArchiviUI.frmGeneratoriNew(True, CType(IIf(chkCAM_H.Checked, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE), ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE), Archivi.Elementi.Generatore.E_FLUIDO.ARIA, False, False, Nothing, False) With {.StoSelezionandoGeneratore = True}
         If modalitàPDCRev AndAlso chkUtilizzaXRaff2.Checked Then
             SelGen.SoloRiscaldamento = False
             SelGen.SoloReversibili = True
@@ -424,15 +424,15 @@ Public Class ctrImpianto_Wizard_H
             ID_GenH_selezionato_diretto = SelGen.idSelezione
             nome_GenH_selezionato_diretto = cmbRisc_Diretto.Text
             Select Case SelGen.TipoSelezionato
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.CALDAIA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE
                     Tipo_GENH_selezionato_diretto = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_CALDAIA
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
                     Tipo_GENH_selezionato_diretto = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_POMPA_CALORE
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.RETE_TELERISCALDAMENTO_LOCALE_UTENZA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
                     Tipo_GENH_selezionato_diretto = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_TELERISCALDAMENTO
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
                     Tipo_GENH_selezionato_diretto = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_BIOMASSA
-                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.CHILLER
+                Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
                     Tipo_GENH_selezionato_diretto = clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_CHILLER
             End Select
         End If
@@ -586,18 +586,18 @@ Public Class ctrImpianto_Wizard_H
         On Error Resume Next
 
         With Ram_H
-            .Nome = .CreaNome_Default(ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+            .Nome = .CreaNome_Default(ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             .boolAttiva_2013 = attivo
             Select Case TipoRam_IDRO
                 Case TIPO_IDRONICO.RADIATORE
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_ad_acqua_tradizionali_Ad_elementi_in_ghisa_e_simili_a_colonna
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_ad_acqua_generico
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                 Case TIPO_IDRONICO.PANNELLO
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiante_annegato_a_pavimento_a_parete_a_soffitto
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.CondensazioneBT
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                 Case TIPO_IDRONICO.FANCOIL
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettore_
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Calore_da_solare_termico_minieolico
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
             End Select
 
             'N.B.   PER VALORI RICAVATI DA UNI-EN-442-1-IT:2004 ***********
@@ -640,7 +640,7 @@ Public Class ctrImpianto_Wizard_H
                         .CoeffMolt = CInt(_fie_des / 65.0)
                         .Fi_des = .Fi_primo_des * .CoeffMolt
 
-                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20.0)
+                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.H, 20.0)
 
                         Ram_H.Fi_des = CType(.Fi_des, Single)
 
@@ -660,7 +660,7 @@ Public Class ctrImpianto_Wizard_H
                         .CoeffMolt = ZR.SupUtile
                         .Fi_des = .Fi_primo_des * .CoeffMolt
 
-                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20.0)
+                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.H, 20.0)
 
                         Ram_H.Fi_des = CType(.Fi_des, Single)
 
@@ -679,7 +679,7 @@ Public Class ctrImpianto_Wizard_H
                         .CoeffMolt = CInt(_fie_des / 65.0)
                         .Fi_des = .Fi_primo_des * .CoeffMolt
 
-                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20.0)
+                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.H, 20.0)
 
                         Ram_H.Fi_des = CType(.Fi_des, Single)
 
@@ -722,10 +722,10 @@ Public Class ctrImpianto_Wizard_H
 
         If _boolCreato = False Then Exit Function
 
-        Dim _SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretta_Aeraulico)
+        Dim _SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
         With _SI_H
-            .Codice = .CreaCodice_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-            .Nome = .CreaNome_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretta_Aeraulico)
+            .Codice = .CreaCodice_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
+            .Nome = .CreaNome_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
             .RipartizioneAutomaticaCENED = chkRipartisci.Checked
             _str_Guid_SI_H = .GUID
             pEdificio.SistemiImpiantistici_H.Add(_SI_H)
@@ -741,15 +741,15 @@ Public Class ctrImpianto_Wizard_H
             ' lists.
             _ZR.Ramificazioni_H.Add(New Archivi.cl_Ramificazione_H(_str_Guid_SI_H))
             With _ZR.Ramificazioni_H(_ZR.Ramificazioni_H.Count - 1)
-                .Nome = .CreaNome_Default(_ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                .Nome = .CreaNome_Default(_ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = _boolCreato
 
                 If chkCAM_H.Checked Then
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Generatore_di_aria_calda_BIOMASSA_1
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.DIRETTA_Generico
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                 ElseIf chkSPLIT_H.Checked Then
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Generatore_di_aria_calda_BIOMASSA_1
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.DIRETTA_Generico
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                 End If
 
                 ' The figure of 1000 is held only until Registra_GENERAZIONE_H_Diretto replaces it
@@ -791,8 +791,8 @@ Public Class ctrImpianto_Wizard_H
 
         Dim _SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         With _SI_H
-            .Codice = .CreaCodice_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-            .Nome = .CreaNome_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+            .Codice = .CreaCodice_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
+            .Nome = .CreaNome_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
             .RipartizioneAutomaticaCENED = chkRipartisci.Checked
             .Aeraulico_TemperaturaImmissioneAria = 20.0
             _str_Guid_SI_H = .GUID
@@ -808,11 +808,11 @@ Public Class ctrImpianto_Wizard_H
             ' centralised.
             _ZR.Ramificazioni_H.Add(New Archivi.cl_Ramificazione_H(_str_Guid_SI_H))
             With _ZR.Ramificazioni_H(_ZR.Ramificazioni_H.Count - 1)
-                .Nome = .CreaNome_Default(_ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                .Nome = .CreaNome_Default(_ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = _boolCreato
 
-                .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Generatore_di_aria_calda_ARIA_1
-                .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.DIRETTA_Generico
+                .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Aeraulico
+                .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
 
             End With
         Next
@@ -849,8 +849,8 @@ Public Class ctrImpianto_Wizard_H
         Dim _str_Guid_SI_H As String = ""
         Dim _SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         With _SI_H
-            .Codice = .CreaCodice_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-            .Nome = .CreaNome_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+            .Codice = .CreaCodice_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
+            .Nome = .CreaNome_Default(pEdificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
             .RipartizioneAutomaticaCENED = chkRipartisci.Checked
             _str_Guid_SI_H = .GUID
             pEdificio.SistemiImpiantistici_H.Add(_SI_H)
@@ -913,7 +913,7 @@ Public Class ctrImpianto_Wizard_H
         Dim _CT As New Archivi.cl_CentraleTermica
         SettaRipartizione(_CT)
         With _CT
-            .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
+            .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
             .Nome = cl_CentraleTermica.CreaNome_Default(pEdificio.CentraliTermiche.Count)
             ' This takes the last system in SistemiImpiantistici_H, so it relies on
             ' Registra_SI_Ramificazioni_H_Aereaulica having just added it for this unit.
@@ -939,7 +939,7 @@ Public Class ctrImpianto_Wizard_H
                     Gen.AnnoManutenzione = CType(txtAnnoH.Value, Integer)
                     '----------------------
                     Gen.MetodoCalcolo_GeneratoreDiRelazione = pProgettoCorrente.MetodoDiCalcolo_2013
-                    Gen.prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.T
+                    Gen.prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     Gen.CaricaDaXML(Gen_DB.GUID_XML, _str_Guid_CT)
 
                     ' The archive import runs only for a real archive id. An id of 0 keeps the
@@ -951,10 +951,10 @@ Public Class ctrImpianto_Wizard_H
                     Gen.boolUtilizzaPerAPE = True   'Imposto di default
                     Gen.Locked = False
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
-                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA
+                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
                 Case Archivi.clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_POMPA_CALORE
-                    Dim Gen As New Archivi.clPompaDiCalore(pFolderTemp, _str_Guid_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA, _servizio)
+                    Dim Gen As New Archivi.clPompaDiCalore(pFolderTemp, _str_Guid_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, _servizio)
                     Gen.CodiceCatastoRegionaleImpiantiTermici = txtTargaAria.Text
                     Gen.NomeGeneratore = Gen.NomeGeneratore & "_" & nGeneratore.ToString
 
@@ -970,7 +970,7 @@ Public Class ctrImpianto_Wizard_H
                         ' The generator service is forced back only when the plant is heating only
                         ' and the archive record says otherwise.
                         If _servizio <> Gen.Servizio Then   ' SOLO SE "CT.Servizio" è diverso da "Gen.Servizio"
-                            If _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R Then
+                            If _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                                 Gen.Servizio = _servizio
                             End If
                         End If
@@ -980,9 +980,9 @@ Public Class ctrImpianto_Wizard_H
                     Gen.Locked = False
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
                     If Gen.PompaElettrica Then
-                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GRUPPO_FRIGORIFERO
+                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     Else
-                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA
+                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     End If
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
                 Case Archivi.clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_TELERISCALDAMENTO
@@ -1027,7 +1027,7 @@ Public Class ctrImpianto_Wizard_H
         Dim _CT As New Archivi.cl_CentraleTermica
         SettaRipartizione(_CT)
         With _CT
-            .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
+            .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
             .Nome = cl_CentraleTermica.CreaNome_Default(pEdificio.CentraliTermiche.Count)
             ' This takes the last system in SistemiImpiantistici_H, so it relies on
             ' Registra_SI_Ramificazioni_H_Diretta having just added it for this unit.
@@ -1038,7 +1038,7 @@ Public Class ctrImpianto_Wizard_H
             pEdificio.CentraliTermiche.Add(_CT)
             If modalitàPDCRev AndAlso chkUtilizzaXRaff2.Checked Then
                 Dim _CTH As cl_CentraleTermica = CType(.Clone, Archivi.cl_CentraleTermica)
-                _CTH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.MG
+                _CTH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 _CTH.GUID = Guid.NewGuid.ToString
                 pEdificio.CentraliTermiche.Add(_CTH)
                 .GuidIbrida = _CTH.GUID
@@ -1066,7 +1066,7 @@ Public Class ctrImpianto_Wizard_H
                     Gen.AnnoManutenzione = CType(txtAnnoH.Value, Integer)
                     '----------------------
                     Gen.MetodoCalcolo_GeneratoreDiRelazione = pProgettoCorrente.MetodoDiCalcolo_2013
-                    Gen.prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.T
+                    Gen.prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     Gen.CaricaDaXML(Gen_DB.GUID_XML, _str_Guid_CT)
 
                     If ID_GenH_selezionato_diretto > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Gen, ID_GenH_selezionato_diretto, pProgettoCorrente.MetodoDiCalcolo_2013, 80, 70, 1)
@@ -1075,11 +1075,11 @@ Public Class ctrImpianto_Wizard_H
                     Gen.boolUtilizzaPerAPE = True   'Imposto di default
                     Gen.Locked = False
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
-                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA
+                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
                     pot_caldaia = CType(Gen.Pn(False, False), Single)
                 Case Archivi.clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_POMPA_CALORE
-                    Dim Gen As New Archivi.clPompaDiCalore(pFolderTemp, _str_Guid_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA, _servizio)
+                    Dim Gen As New Archivi.clPompaDiCalore(pFolderTemp, _str_Guid_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, _servizio)
                     Gen.CodiceCatastoRegionaleImpiantiTermici = txtTargaDiretto.Text
                     Gen.NomeGeneratore = Gen.NomeGeneratore & "_" & nGeneratore.ToString
 
@@ -1093,7 +1093,7 @@ Public Class ctrImpianto_Wizard_H
                     If ID_GenH_selezionato_diretto > 0 Then
                         Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Gen, ID_GenH_selezionato_diretto, -1000.0)
                         If _servizio <> Gen.Servizio Then   ' SOLO SE "CT.Servizio" è diverso da "Gen.Servizio"
-                            If _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R Then
+                            If _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                                 Gen.Servizio = _servizio
                             End If
                         End If
@@ -1103,9 +1103,9 @@ Public Class ctrImpianto_Wizard_H
                     Gen.Locked = False
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
                     If Gen.PompaElettrica Then
-                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GRUPPO_FRIGORIFERO
+                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     Else
-                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA
+                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     End If
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
                     pot_caldaia = CType(Gen.Pn(False, False), Single)
@@ -1176,12 +1176,12 @@ Public Class ctrImpianto_Wizard_H
             ' The plant is mixed (M) only in the combined wizard, when the building has a domestic
             ' hot water system. Otherwise it is heating only (R).
             If SoloH Then
-                .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
+                .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
             Else
                 If Not pProgettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 And Combinata Then
-                    .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.M    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
+                    .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
                 Else
-                    .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
+                    .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H    'Potrebbe convertirsi a M (Misto Riscaldamento/ACS)
                 End If
             End If
 
@@ -1208,7 +1208,7 @@ Public Class ctrImpianto_Wizard_H
             ' new GUID. The two are cross-linked through GuidIbrida, and both are marked Ibrida.
             If modalitàPDCRev AndAlso chkUtilizzaXRaff1.Checked Then
                 Dim _CTH As cl_CentraleTermica = CType(.Clone, Archivi.cl_CentraleTermica)
-                _CTH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.MG
+                _CTH.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 _CTH.GUID = Guid.NewGuid.ToString
                 pEdificio.CentraliTermiche.Add(_CTH)
                 .GuidIbrida = _CTH.GUID
@@ -1229,13 +1229,13 @@ Public Class ctrImpianto_Wizard_H
         Dim sTmandata As Double
         Dim sTritorno As Double
         If chkRAD_H.Checked Then
-            Archivi.cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_ad_acqua_tradizionali_Ad_elementi_in_ghisa_e_simili_a_colonna, sTmandata, sTritorno)
+            Archivi.cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata, sTmandata, sTritorno)
         Else
             If chkPAN_H.Checked Then
-                Archivi.cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiante_annegato_a_pavimento_a_parete_a_soffitto, sTmandata, sTritorno)
+                Archivi.cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013, sTmandata, sTritorno)
             Else
                 If chkFAN_H.Checked Then
-                    Archivi.cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettore_, sTmandata, sTritorno)
+                    Archivi.cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori, sTmandata, sTritorno)
                 End If
             End If
         End If
@@ -1255,7 +1255,7 @@ Public Class ctrImpianto_Wizard_H
                     Gen.AnnoManutenzione = CType(txtAnnoH.Value, Integer)
                     '----------------------
                     Gen.MetodoCalcolo_GeneratoreDiRelazione = pProgettoCorrente.MetodoDiCalcolo_2013
-                    Gen.prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.T
+                    Gen.prospetto31_GeneratoreDiRelazione = Not pEdificio.CENTRALIZZATO_ACS And _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     Gen.CaricaDaXML(Gen_DB.GUID_XML, _str_Guid_CT)
 
                     If ID_GenH_selezionato_idronico > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(Gen, ID_GenH_selezionato_idronico, pProgettoCorrente.MetodoDiCalcolo_2013, 80, 70, 1)
@@ -1280,10 +1280,10 @@ Public Class ctrImpianto_Wizard_H
 
                     Gen.Locked = False
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
-                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA
+                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
                 Case Archivi.clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_POMPA_CALORE
-                    Dim Gen As New Archivi.clPompaDiCalore(pFolderTemp, _str_Guid_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA, _servizio)
+                    Dim Gen As New Archivi.clPompaDiCalore(pFolderTemp, _str_Guid_CT, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, _servizio)
                     Gen.CodiceCatastoRegionaleImpiantiTermici = txtTargaIdronico.Text
                     Gen.NomeGeneratore = Gen.NomeGeneratore & "_" & nGeneratore.ToString
 
@@ -1297,7 +1297,7 @@ Public Class ctrImpianto_Wizard_H
                     If ID_GenH_selezionato_idronico > 0 Then
                         Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(Gen, ID_GenH_selezionato_idronico, -1000.0)
                         If _servizio <> Gen.Servizio Then   ' SOLO SE "CT.Servizio" è diverso da "Gen.Servizio"
-                            If _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.R Then
+                            If _servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                                 Gen.Servizio = _servizio
                             End If
                         End If
@@ -1318,9 +1318,9 @@ Public Class ctrImpianto_Wizard_H
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
 
                     If Gen.PompaElettrica Then
-                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GRUPPO_FRIGORIFERO
+                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     Else
-                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA_ACQUA
+                        Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     End If
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
 
@@ -1349,7 +1349,7 @@ Public Class ctrImpianto_Wizard_H
                     Gen.Locked = False
                     Gen.SalvaXML(Gen_DB.GUID_XML)   'Mantengo qui questa sequenza
 
-                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SOTTOSTAZIONE_TERMICA_UTENZA
+                    Gen_DB.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                     Gen_DB.NomeGeneratore = Gen.NomeGeneratore
                 Case Archivi.clGeneratoreBase_XML.TIPO_GENERATORE_INDICE.TG_BIOMASSA
                     Dim Gen As New Archivi.clGeneratore_Biomassa(pFolderTemp, _str_Guid_CT, _servizio)
@@ -1433,25 +1433,25 @@ Public Class ctrImpianto_Wizard_H
                 Case servizioBase.H
                     ' H accepts four Utilizzo values, and HC accepts only the two combined ones.
                     ' Every other value skips the generator.
-                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.SOLO_RISCALDAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.SOLO_ACQUA_SANITARIA_NEI_LOCALI_LUOGHI_DI_LAV AndAlso
-                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
+                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.ACS AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS Then
 
                         Continue For
 
                     End If
                 Case servizioBase.C
-                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.SOLO_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
+                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS Then
 
                         Continue For
 
                     End If
                 Case servizioBase.HC
-                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_RAFFRESCAMENTO AndAlso
-                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACQUA_SANITARIA Then
+                    If Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO AndAlso
+                 Generatori(i).Utilizzo <> Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS Then
 
                         Continue For
 
@@ -1489,7 +1489,7 @@ Public Class ctrImpianto_Wizard_H
 
         CT.RipartisciImpianto = chkRipartisci.Checked
 
-        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.X_Millesimi
+        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_millesimi_riscaldamento
         CT.ValoreRipartizioneImpianto = CType(txtMillesimi.Value, Double)
     End Sub
 

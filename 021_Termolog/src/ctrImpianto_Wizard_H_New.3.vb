@@ -24,17 +24,17 @@ Partial Public Class ctrImpianto_Wizard_H_New
             '------------------------------------------
             Select Case TipoRam_IDRO
                 Case TIPO_IDRONICO.RADIATORE
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RadiatoriAlluminio
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Circuito_A_Radiatori_situazione_1
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                 Case TIPO_IDRONICO.PANNELLO
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Terra
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiante_Terra_situazione_a1
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                     ' Floor panels override the low-inertia default set above. Radiators and
                     ' fan-coils keep it.
                     .RadioBassaInerzia = False
                 Case TIPO_IDRONICO.FANCOIL
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.VentilconvettoriConTermostato_Maniglie_o_ValvoleManuali
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Circuito_A_Ventilconvettori
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
             End Select
             Dim t1 As Double
             Dim t2 As Double
@@ -74,7 +74,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         ' 975. A value below 32.5 gives 0.
                         .CoeffMolt = CInt(Me.CalcolaFieDes(ZR.Id) / 65)
                         .Fi_des = .Fi_primo_des * .CoeffMolt
-                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20)
+                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.H, 20)
                         Ram_H.Fi_des = .Fi_des
                         Ram_H.coll_TerminaliEmissione.Add(T)
                     Case TIPO_IDRONICO.PANNELLO
@@ -85,7 +85,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         ' count.
                         .CoeffMolt = ZR.SupUtile
                         .Fi_des = .Fi_primo_des * .CoeffMolt
-                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20)
+                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.H, 20)
                         Ram_H.Fi_des = .Fi_des
                         Ram_H.coll_TerminaliEmissione.Add(T)
                     Case TIPO_IDRONICO.FANCOIL
@@ -97,7 +97,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         .Fi_primo_des = .B * (.Differenza_T_media_fluido_ambiente ^ .Esponente_curva)
                         .CoeffMolt = CInt(Me.CalcolaFieDes(ZR.Id) / 65)
                         .Fi_des = .Fi_primo_des * .CoeffMolt
-                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.RISCALDAMENTO, 20)
+                        .Calcola(Archivi.ClGlobal.E_SERVIZIO.H, 20)
                         Ram_H.Fi_des = .Fi_des
                         Ram_H.coll_TerminaliEmissione.Add(T)
                 End Select
@@ -152,7 +152,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
         ' RICARICO GUID
         Dim GUID_SI_R As String = ""
-        Dim SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.H_Diretta)
+        Dim SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
         With SI_H
             '-------------------------------
             ' DATI GENERALI
@@ -161,7 +161,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             .Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(
             Archivi.ClGlobal.edificio,
             Archivi.clDati.E_SINGOLO_SERVIZIO.H,
-            Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.H_Diretta)
+            Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
             .RipartizioneAutomaticaCENED = Me.chkRipartisci.Checked
             ' The GUID is read before the system is added. Every branch created below refers to
             ' the system only through this string.
@@ -205,11 +205,11 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 If Me.chkCAM_H.Checked = True Then 'cassette scoperte a massa
                     ' If both boxes are checked the CAM choice wins. Both choices currently write
                     ' the same two descriptors.
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.VentilconvettoriAsportataTermicaAMassaScopertaIdronicaConCaldaiaACondensazione_COP_APZ_2_25___43087
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Circuito_A_Ventilconvettori___43087
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                 ElseIf Me.chkSPLIT_H.Checked = True Then 'cassette scoperte a massa
-                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.VentilconvettoriAsportataTermicaAMassaScopertaIdronicaConCaldaiaACondensazione_COP_APZ_2_25___43087
-                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Circuito_A_Ventilconvettori___43087
+                    .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
+                    .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
                 End If
 
                 'la potenza è fornita dal programma (ERRORE 448 09)
@@ -261,7 +261,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
         ' RICARICO GUID
         Dim GUID_SI_R As String = ""
-        Dim SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.H_Aria)
+        Dim SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
         With SI_H
             '-------------------------------
             ' DATI GENERALI
@@ -269,7 +269,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             .Codice = Archivi.cl_SistemaImpiantistico.CreaCodice_Default(Archivi.ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             .Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(
             Archivi.ClGlobal.edificio,
-            Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.H_Aria)
+            Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
             .RipartizioneAutomaticaCENED = Me.chkRipartisci.Checked
             ' An air-only system supplies air at 30. A mixed air-water system supplies it at 20,
             ' since the water side covers the rest.
@@ -308,8 +308,8 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 '-------------------------------
                 .Nome = Archivi.cl_Ramificazione.CreaNome_Default(ZR.Ramificazioni_H.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
                 .boolAttiva_2013 = esisteArianSingola
-                .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Impianto_misto_aria_primaria_da_canalizzare
-                .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Circuito_A_Ventilconvettori___43087
+                .enum_Descrizione_Minore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
+                .enum_Descrizione_Maggiore4 = Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
 
             End With
         Next
@@ -355,7 +355,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
         ' RICARICO GUID
         Dim GUID_SI_R As String = ""
-        Dim SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.H_Idronica)
+        Dim SI_H As New Archivi.cl_SistemaImpiantistico_H(Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         With SI_H
             '-------------------------------
             ' DATI GENERALI
@@ -363,7 +363,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             .Codice = Archivi.cl_SistemaImpiantistico.CreaCodice_Default(Archivi.ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.H)
             .Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(
             Archivi.ClGlobal.edificio,
-            Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.H_Idronica)
+            Archivi.clDati.E_SINGOLO_SERVIZIO.H, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
             .RipartizioneAutomaticaCENED = Me.chkRipartisci.Checked
             ' Index 0 selects tabular distribution and index 1 the non-tabular one. Index 2 sets
             ' only the detailed flag and leaves boolTabellareIdronico at its default. Any other

@@ -24,7 +24,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             Dim nGeneratore_CentraleTermica As String = ""
             Dim myCT As New cl_CentraleTermica
             SettaRipartizione(myCT)
-            myCT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica
+            myCT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
             ' The count is read before Add, so the name is built from the index the new plant will
             ' get.
             myCT.Nome = cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
@@ -53,7 +53,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
                         ' The service was set to CentraleTermica above, so as written this
                         ' evaluates to False.
-                        myGeneratore.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Combinata
+                        myGeneratore.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         ' Defaults are loaded before the catalogue import so that imported values
                         ' take precedence.
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
@@ -70,10 +70,10 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         ' The XML is written before the database row, which refers to it through
                         ' GUID_XML.
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
-                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaComb
+                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
                     Case 1
-                        Dim myGeneratore As New clPompaDiCalore(ClGlobal.folderTemp, nGeneratore_CentraleTermica, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, myServizio)
+                        Dim myGeneratore As New clPompaDiCalore(ClGlobal.folderTemp, nGeneratore_CentraleTermica, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, myServizio)
                         myGeneratore.CodiceCatastoRegionaleImpiantiTermici = txtTargaAria.Text
                         myGeneratore.NomeGeneratore = myGeneratore.NomeGeneratore & "_" & nGeneratore.ToString
                         myGeneratore.AnnoInstallazione = txtAnnoInstallazioneAria.Text
@@ -85,7 +85,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                             ' The catalogue may carry another service; it is reset to the plant's
                             ' service only when the plant is a plain heating plant.
                             If myServizio <> myGeneratore.Servizio Then
-                                If myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica Then
+                                If myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                                     myGeneratore.Servizio = myServizio
                                 End If
                             End If
@@ -96,9 +96,9 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
                         ' Electric heat pumps are filed under a separate category.
                         If myGeneratore.PompaElettrica = True Then
-                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PE_CicloInverso
+                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         Else
-                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         End If
 
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
@@ -118,7 +118,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.Locked = False
 
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
-                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaBiomasse
+                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
                 End Select
                 myGeneratore_DB.GUIDCentraleTermica = nGeneratore_CentraleTermica
@@ -144,7 +144,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             Dim nGeneratore_CentraleTermica As String = ""
             Dim myCT As New cl_CentraleTermica
             SettaRipartizione(myCT)
-            myCT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica
+            myCT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
             myCT.Nome = cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
             myCT.GUID_SI_H = ClGlobal.edificio.SistemiImpiantistici_H(ClGlobal.edificio.SistemiImpiantistici_H.Count - 1).GUID
             myCT.bool31 = False
@@ -157,7 +157,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 ' The clone gets a new GUID so the two plants stay distinct. Properties set after
                 ' Add still reach the stored object because it is a reference.
                 Dim myCTDIR As cl_CentraleTermica = myCT.Clone
-                myCTDIR.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RaffrescamentoDiretto
+                myCTDIR.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 myCTDIR.GUID = Guid.NewGuid.ToString
                 ClGlobal.edificio.CentraliTermiche.Add(myCTDIR)
                 myCT.GuidIbrida = myCTDIR.GUID
@@ -187,7 +187,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.AnnoInstallazione = txtAnnoDiretto.Text
                         myGeneratore.AnnoManutenzione = txtAnnoManutenzioneDiretto.Text
                         myGeneratore.MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
-                        myGeneratore.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica_Combinata
+                        myGeneratore.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         myGeneratore.CaricaDaXML(myGeneratore_DB.GUID_XML, nGeneratore_CentraleTermica)
                         If ID_GenH_selezionato_diretto > 0 Then Archivi.Elementi.Generatore.ImportaDaArchivio_Caldaia(myGeneratore, ID_GenH_selezionato_diretto, ClGlobal.prog.MetodoDiCalcolo_2013, 80, 70, 1)
                         If myGeneratore.Fi_gn_Pn_SempW = 0 Then
@@ -198,11 +198,11 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.Locked = False
 
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
-                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaComb
+                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
                         currPn = myGeneratore.Pn
                     Case 1
-                        Dim myGeneratore As New clPompaDiCalore(ClGlobal.folderTemp, nGeneratore_CentraleTermica, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, myServizio)
+                        Dim myGeneratore As New clPompaDiCalore(ClGlobal.folderTemp, nGeneratore_CentraleTermica, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, myServizio)
                         myGeneratore.CodiceCatastoRegionaleImpiantiTermici = txtTargaDiretto.Text
                         myGeneratore.NomeGeneratore = myGeneratore.NomeGeneratore & "_" & nGeneratore.ToString
                         myGeneratore.AnnoInstallazione = txtAnnoDiretto.Text
@@ -212,7 +212,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         If ID_GenH_selezionato_diretto > 0 Then
                             Archivi.Elementi.Generatore.ImportaDaArchivio_PompaCalore_Riscaldamento(myGeneratore, ID_GenH_selezionato_diretto)
                             If myServizio <> myGeneratore.Servizio Then
-                                If myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleTermica Then
+                                If myServizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                                     myGeneratore.Servizio = myServizio
                                 End If
                             End If
@@ -222,9 +222,9 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
                         If myGeneratore.PompaElettrica = True Then
-                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PE_CicloInverso
+                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         Else
-                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                            myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         End If
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
                         currPn = myGeneratore.Pn
@@ -253,7 +253,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         myGeneratore.Locked = False
 
                         myGeneratore.SalvaXML(myGeneratore_DB.GUID_XML)
-                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaBiomasse
+                        myGeneratore_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
                         currPn = myGeneratore.Pn
                 End Select

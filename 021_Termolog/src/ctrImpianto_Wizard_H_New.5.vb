@@ -31,12 +31,12 @@ Partial Public Class ctrImpianto_Wizard_H_New
         Dim CT As New cl_CentraleTermica
         SettaRipartizione(CT)
         If SoloH Then
-            CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc
+            CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
         Else
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 And Combinata Then
                 CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
             Else
-                CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc
+                CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
             End If
         End If
         CT.Nome = cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
@@ -66,7 +66,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
         ' point to each other through GuidIbrida and are both flagged Ibrida.
         If modalitàPDCRev AndAlso chkUtilizzaXRaff1.Checked Then
             Dim ctRaff As cl_CentraleTermica = CT.Clone()
-            ctRaff.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raff
+            ctRaff.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
             ' The twin gets its own GUID, so it is distinct from the heating plant it was cloned
             ' from.
             ctRaff.GUID = Guid.NewGuid().ToString()
@@ -87,9 +87,9 @@ Partial Public Class ctrImpianto_Wizard_H_New
         Dim ritorno As Double = Nothing
 
         If chkRAD_H.Checked Then
-            cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori, mandata, ritorno)
+            cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata, mandata, ritorno)
         ElseIf chkPAN_H.Checked Then
-            cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli, mandata, ritorno)
+            cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013, mandata, ritorno)
         ElseIf chkFAN_H.Checked Then
             cl_Ramificazione_H.Idronico_Suggerisci_TMandata_TRitorno_Minore4(cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori, mandata, ritorno)
         End If
@@ -115,7 +115,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 G.AnnoManutenzione = CInt(txtAnnoManutenzione.Text)
                 G.MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
 
-                G.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And servizioCT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                G.prospetto31_GeneratoreDiRelazione = Not ClGlobal.edificio.CENTRALIZZATO_ACS And servizioCT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
                 G.CaricaDaXML(gene.GUID_XML, guidCT)
 
@@ -147,11 +147,11 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                 G.SalvaXML(gene.GUID_XML)
 
-                gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia
+                gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 gene.NomeGeneratore = G.NomeGeneratore
 
             Case 1
-                Dim G As New clPompaDiCalore(ClGlobal.folderTemp, guidCT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore_TermicaCombustione, servizioCT)
+                Dim G As New clPompaDiCalore(ClGlobal.folderTemp, guidCT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, servizioCT)
 
                 G.CodiceCatastoRegionaleImpiantiTermici = txtTargaIdronico.Text
                 G.NomeGeneratore = G.NomeGeneratore & "_" & nGeneratore.ToString
@@ -166,7 +166,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
                     ' The service is forced back only when the plant is heating-only. A combined
                     ' plant keeps the service the archive set.
                     If G.Servizio <> servizioCT Then
-                        If servizioCT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc Then G.Servizio = servizioCT
+                        If servizioCT = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then G.Servizio = servizioCT
                     End If
                 End If
 
@@ -185,9 +185,9 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 G.SalvaXML(gene.GUID_XML) '<----- SALVATAGGIO XML
 
                 If G.PompaElettrica Then
-                    gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore_ElettricaAccensione
+                    gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Else
-                    gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore_TermicaCombustione
+                    gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                 End If
 
                 gene.NomeGeneratore = G.NomeGeneratore
@@ -237,7 +237,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                 G.SalvaXML(gene.GUID_XML) '<----- SALVATAGGIO XML
 
-                gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                gene.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 gene.NomeGeneratore = G.NomeGeneratore
 
         End Select
@@ -326,23 +326,23 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
             Select Case servizio
                 Case servizioBase.H
-                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC AndAlso
-                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ACSRISC AndAlso
-                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ALTRO AndAlso
-                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR Then
+                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.NON_DEFINITO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO Then
                         Continue For
                     End If
 
                 Case servizioBase.C
-                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RAFFR AndAlso
-                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ALTRO AndAlso
-                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR Then
+                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RAFFRESCAMENTO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.NON_DEFINITO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO Then
                         Continue For
                     End If
 
                 Case servizioBase.HC
-                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISC_e_RAFFR AndAlso
-                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ALTRO Then
+                    If Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO AndAlso
+                        Not Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.NON_DEFINITO Then
                         Continue For
                     End If
 
@@ -351,9 +351,9 @@ Partial Public Class ctrImpianto_Wizard_H_New
             ' For any other tipoGen value, the generation system is not filtered.
             Select Case tipoGen
                 Case qualeGeneratore.PDC
-                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Pompe_Di_Calore Then Continue For
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE Then Continue For
                 Case qualeGeneratore.Biomassa
-                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Generatore_a_Biomassa Then Continue For
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BIOMASSA Then Continue For
 
             End Select
 
@@ -368,7 +368,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
     Private Sub SettaRipartizione(ByRef CT As cl_CentraleTermica)
         On Error Resume Next
         CT.RipartisciImpianto = chkRipartisci.Checked
-        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Millesimi
+        CT.TipoRipartizioneImpianto = clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_millesimi_riscaldamento
         ' If the text is not numeric, CDbl fails and the share keeps its previous value.
         CT.ValoreRipartizioneImpianto = CDbl(txtMillesimi.Text)
 

@@ -91,20 +91,20 @@ Partial Public Class ctrImpianto_Wizard_H_New
                 Dim zona As New Archivi.Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
                 zona.readFromDB(Nothing, CInt(ClGlobal.prog.IstanzaProprieta.gb_Zone(z).id), True, False)
                 For Each loc As Archivi.Edificio.clLocale_11300 In zona.collLocali
-                    With loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ARIA_VENTILAZIONE_IN)
+                    With loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                         If .boolVentilazioneMeccanica Then
                             If .PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione =
-                           Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CONDOTTE Then
+                           Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                                 'PORTATA AERAULICA CON SERVIZIO UMIDIFICATORE...
                                 PanelAriaCanalizzata.Enabled = True
                                 FoundCanalizzata = True
                             End If
                         End If
                     End With
-                    With loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.ARIA_VENTILAZIONE_OUT)
+                    With loc.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione)
                         If .boolVentilazioneMeccanica Then
                             If .PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione =
-                            Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.CONDOTTE Then
+                            Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                             End If
                         End If
                     End With

@@ -85,8 +85,8 @@ Partial Class ctrImpianto_Wizard_W
         resources.ApplyResources(Me.txtVolume, "txtVolume")
         Me.txtVolume.Name = "txtVolume"
         Me.txtVolume.StileNumerico = RensaTra.Controlli.StileTestoNumerico.standard
-        Me.txtVolume.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.per_eccesso
-        Me.txtVolume.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.a_2_dec
+        Me.txtVolume.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Eccesso
+        Me.txtVolume.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVolume.ValoreMaxValidazione = 0.0R
         Me.txtVolume.ValoreMinValidazione = 0.0R
         '
@@ -153,8 +153,8 @@ Partial Class ctrImpianto_Wizard_W
         resources.ApplyResources(Me.txtW_PBoiler, "txtW_PBoiler")
         Me.txtW_PBoiler.Name = "txtW_PBoiler"
         Me.txtW_PBoiler.StileNumerico = RensaTra.Controlli.StileTestoNumerico.standard
-        Me.txtW_PBoiler.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.per_eccesso
-        Me.txtW_PBoiler.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.a_2_dec
+        Me.txtW_PBoiler.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Eccesso
+        Me.txtW_PBoiler.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtW_PBoiler.ValoreMaxValidazione = 0.0R
         Me.txtW_PBoiler.ValoreMinValidazione = 0.0R
         '
@@ -212,8 +212,8 @@ Partial Class ctrImpianto_Wizard_W
         resources.ApplyResources(Me.txtAnnoW, "txtAnnoW")
         Me.txtAnnoW.Name = "txtAnnoW"
         Me.txtAnnoW.StileNumerico = RensaTra.Controlli.StileTestoNumerico.standard
-        Me.txtAnnoW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.per_eccesso
-        Me.txtAnnoW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.a_2_dec
+        Me.txtAnnoW.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Eccesso
+        Me.txtAnnoW.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAnnoW.ValoreMaxValidazione = 0.0R
         Me.txtAnnoW.ValoreMinValidazione = 0.0R
         '

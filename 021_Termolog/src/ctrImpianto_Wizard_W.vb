@@ -152,7 +152,7 @@ Public Class ctrImpianto_Wizard_W
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next
 
-        Dim _frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TG_RISCALDAMENTO, -1, False, False, Nothing, False)
+        Dim _frm As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE, -1, False, False, Nothing, False)
         _frm.StoSelezionandoGeneratore = True
         _frm.SoloACS = True
         _frm.ShowDialog()
@@ -269,8 +269,8 @@ Public Class ctrImpianto_Wizard_W
                 tub.IDZR = zr.Id
                 tub.GUID_appartenenza = zr.Id
                 tub.GUID_Ramificazione_2013 = zr.Ramificazioni_W(zr.Ramificazioni_W.Count - 1).GUID
-                tub.Servizio_2013 = Archivi.ClGlobal.E_SERVIZIO.ACS
-                tub.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Utenza
+                tub.Servizio_2013 = Archivi.ClGlobal.E_SERVIZIO.W
+                tub.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario
                 pEdificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(tub)
             End If
 
@@ -354,7 +354,7 @@ Public Class ctrImpianto_Wizard_W
                     _Generatore.Locked = False
 
                     GenDBxml.GUIDCentraleTermica = guidCT
-                    GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COMBUSTIBILE_FOSSILE
+                    GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     GenDBxml.NomeGeneratore = _Generatore.NomeGeneratore
                     GenDBxml.Priorita = 1
                     GenDBxml.boolAlternato = False
@@ -362,7 +362,7 @@ Public Class ctrImpianto_Wizard_W
 
                 Case 1 ' POMPE DI CALORE
 
-                    Dim _Generatore As New clPompaDiCalore(pFolderTemp, guidCT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GAS, serv_ct)
+                    Dim _Generatore As New clPompaDiCalore(pFolderTemp, guidCT, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, serv_ct)
 
                     _Generatore.CodiceCatastoRegionaleImpiantiTermici = txtTargaACS.Text
 
@@ -401,9 +401,9 @@ Public Class ctrImpianto_Wizard_W
                     ' Decided after import, because PompaElettrica comes from the archive; the
                     ' constructor always starts with the gas category.
                     If _Generatore.PompaElettrica = True Then
-                        GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA
+                        GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     Else
-                        GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GAS
+                        GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                     End If
                     GenDBxml.NomeGeneratore = _Generatore.NomeGeneratore
                     GenDBxml.Priorita = 1
@@ -444,7 +444,7 @@ Public Class ctrImpianto_Wizard_W
                     _Generatore.SalvaXML(GenDBxml.GUID_XML)
 
                     GenDBxml.GUIDCentraleTermica = guidCT
-                    GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BOILER_A_BIOMASSA
+                    GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     GenDBxml.NomeGeneratore = _Generatore.NomeGeneratore
                     GenDBxml.Priorita = 1
                     GenDBxml.boolAlternato = False
@@ -478,7 +478,7 @@ Public Class ctrImpianto_Wizard_W
             _Generatore.SalvaXML(GenDBxml.GUID_XML)
 
             GenDBxml.GUIDCentraleTermica = guidCT
-            GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BOILER_A_ENERGIA_ELETTRICA
+            GenDBxml.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
             GenDBxml.NomeGeneratore = _Generatore.NomeGeneratore
             GenDBxml.Priorita = 1
             GenDBxml.boolAlternato = False
@@ -506,7 +506,7 @@ Public Class ctrImpianto_Wizard_W
         ' Zones are loaded here only when the caller did not supply them.
         If ZoneRiscaldate Is Nothing Then ' edit poiché ZR preventivamente caricate sono NO ACS e non hanno le ramificazioni W
             ZoneRiscaldate = New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFolderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ID_UI, pEdificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, pEdificio, "", False, False, False)
         End If
 
         Dim numGeneratore As Integer = 0
@@ -559,7 +559,7 @@ Public Class ctrImpianto_Wizard_W
 
         For i = 0 To Generatori.Count - 1
 
-            If Not (Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ACS OrElse Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_E_ACS) Then Continue For
+            If Not (Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ACS OrElse Generatori(i).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_ACS) Then Continue For
             If Generatori(i).Fluido = Archivi.Elementi.Generatore.E_FLUIDO.NESSUNO Then Continue For 'Solare fotovoltaico
 
             ' Entries use the format "Id|Nome|SistemaGenerazione", which AggiornaGeneratori splits
@@ -576,7 +576,7 @@ Public Class ctrImpianto_Wizard_W
         On Error Resume Next
 
         CT.RipartisciImpianto = chkRipartisci.Checked
-        CT.TipoRipartizioneImpianto = Archivi.clProgetto.E_RIPARTIZIONE_IMPIANTO.PER_VOLUME_RISCALDATO
+        CT.TipoRipartizioneImpianto = Archivi.clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_volume_lordo
         ' The split is by heated volume; New_Load sets 10000 by default.
         CT.ValoreRipartizioneImpianto = CDbl(txtVolume.Value)
     End Sub

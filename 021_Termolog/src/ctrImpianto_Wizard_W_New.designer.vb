@@ -211,12 +211,12 @@ Partial Class ctrImpianto_Wizard_W_New
         Me.txtVolume.Location = New System.Drawing.Point(336, 453)
         Me.txtVolume.Name = "txtVolume"
         Me.txtVolume.Size = New System.Drawing.Size(79, 25)
-        Me.txtVolume.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero_con_separatore_delle_migliaia_e_con_alcuni_decimali
+        Me.txtVolume.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtVolume.TabIndex = 8
         Me.txtVolume.Text = "0"
         Me.txtVolume.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtVolume.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.AlGiusto
-        Me.txtVolume.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NoSpazi
+        Me.txtVolume.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
+        Me.txtVolume.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtVolume.ValoreMaxValidazione = 0R
         Me.txtVolume.ValoreMinValidazione = 0R
         Me.txtVolume.Visible = False
@@ -317,12 +317,12 @@ Partial Class ctrImpianto_Wizard_W_New
         Me.txtW_PBoiler.Location = New System.Drawing.Point(100, 236)
         Me.txtW_PBoiler.Name = "txtW_PBoiler"
         Me.txtW_PBoiler.Size = New System.Drawing.Size(69, 25)
-        Me.txtW_PBoiler.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero_con_separatore_delle_migliaia_e_con_alcuni_decimali
+        Me.txtW_PBoiler.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtW_PBoiler.TabIndex = 4
         Me.txtW_PBoiler.Text = "0"
         Me.txtW_PBoiler.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtW_PBoiler.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.AlGiusto
-        Me.txtW_PBoiler.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NoSpazi
+        Me.txtW_PBoiler.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Matematico
+        Me.txtW_PBoiler.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtW_PBoiler, "Potenza in kW del generatore")
         Me.txtW_PBoiler.ValoreMaxValidazione = 0R
         Me.txtW_PBoiler.ValoreMinValidazione = 0R

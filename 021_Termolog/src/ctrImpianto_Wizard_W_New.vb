@@ -153,7 +153,7 @@ Public Class ctrImpianto_Wizard_W_New
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         On Error Resume Next
-        Dim frmg As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.MULTISERVIZIO, -1, False, False, Nothing, False)
+        Dim frmg As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI, -1, False, False, Nothing, False)
         frmg.StoSelezionandoGeneratore = True
         frmg.SoloACS = True
         frmg.ShowDialog()
@@ -233,8 +233,8 @@ Public Class ctrImpianto_Wizard_W_New
                 sis.Distribuzione.boolTabellareIdronico = False
             End If
         End If
-        sis.Codice = Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS)
-        sis.Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        sis.Codice = Archivi.cl_SistemaImpiantistico.CreaCodice_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.W)
+        sis.Nome = Archivi.cl_SistemaImpiantistico.CreaNome_Default(ClGlobal.edificio, Archivi.clDati.E_SINGOLO_SERVIZIO.W, Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
         sis.RipartizioneAutomaticaCENED = chkRipartisci.Checked
 
         If cmbTipoDist.SelectedIndex = 0 Then
@@ -287,7 +287,7 @@ Public Class ctrImpianto_Wizard_W_New
 
             zr.Ramificazioni_W.Add(New Archivi.cl_Ramificazione_W(ZRGuid))
             With zr.Ramificazioni_W(zr.Ramificazioni_W.Count - 1)
-                .Nome = Archivi.cl_Ramificazione.CreaNome_Default(zr.Ramificazioni_W.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS)
+                .Nome = Archivi.cl_Ramificazione.CreaNome_Default(zr.Ramificazioni_W.Count, Archivi.clDati.E_SINGOLO_SERVIZIO.W)
                 .boolAttiva_2013 = attiva
             End With
             ' Analytic calculation needs pipes, so every new branch gets one default pipe (length
@@ -299,8 +299,8 @@ Public Class ctrImpianto_Wizard_W_New
                 t.IDZR = zr.Id
                 t.GUID_appartenenza = zr.Id
                 t.GUID_Ramificazione_2013 = zr.Ramificazioni_W.Item(zr.Ramificazioni_W.Count - 1).GUID
-                t.Servizio_2013 = ClGlobal.E_SERVIZIO.ACS
-                t.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Ramificazione
+                t.Servizio_2013 = ClGlobal.E_SERVIZIO.W
+                t.Appartenenza_2013 = Archivi.clTubazione.E_APPARTENENZA_2013.Di_Utenza_Secondario
 
 
                 ClGlobal.edificio.Tubazioni_ACQUA_Utenza_Secondario_W.Add(t)
@@ -333,7 +333,7 @@ Public Class ctrImpianto_Wizard_W_New
             Dim CT As New Archivi.cl_CentraleTermica
 
             SettaRipartizione(CT)
-            CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            CT.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
             CT.Nome = Archivi.cl_CentraleTermica.CreaNome_Default(ClGlobal.edificio.CentraliTermiche.Count)
             ' Links to the last system added. This relies on being called straight after
             ' Registra_SI_Ramificazioni_W returned True.
@@ -373,7 +373,7 @@ Public Class ctrImpianto_Wizard_W_New
                         g.AnnoInstallazione = txtAnnoW.Text
 
                         g.MetodoCalcolo_GeneratoreDiRelazione = ClGlobal.prog.MetodoDiCalcolo_2013
-                        g.prospetto31_GeneratoreDiRelazione = (Not ClGlobal.edificio.CENTRALIZZATO_ACS And TipoServizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS And ID_GenW_selezionato <= 0)
+                        g.prospetto31_GeneratoreDiRelazione = (Not ClGlobal.edificio.CENTRALIZZATO_ACS And TipoServizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W And ID_GenW_selezionato <= 0)
                         g.CaricaDaXML(Dbgen.GUID_XML, gguid)
                         If ID_GenW_selezionato > 0 Then
                             ' The archive import can overwrite fields, so the years below are set
@@ -390,7 +390,7 @@ Public Class ctrImpianto_Wizard_W_New
                         g.SalvaXML(Dbgen.GUID_XML)
                         g.Locked = False
                         Dbgen.GUIDCentraleTermica = gguid
-                        Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIATERMICA_TERMICA
+                        Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         Dbgen.NomeGeneratore = g.NomeGeneratore
                         Dbgen.Priorita = 1
                         Dbgen.boolAlternato = False
@@ -399,7 +399,7 @@ Public Class ctrImpianto_Wizard_W_New
                         '-------------------------------------------------------------------
                         'Dati catastali
                         '-------------------------------------------------------------------
-                        Dim g As New clPompaDiCalore(ClGlobal.folderTemp, gguid, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIAAMBIENTALE_ARIA, TipoServizio)
+                        Dim g As New clPompaDiCalore(ClGlobal.folderTemp, gguid, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, TipoServizio)
                         g.CodiceCatastoRegionaleImpiantiTermici = txtTargaACS.Text
                         g.NomeGeneratore &= "_" & nGeneratore.ToString
                         g.AnnoInstallazione = txtAnnoW.Text
@@ -410,7 +410,7 @@ Public Class ctrImpianto_Wizard_W_New
                             ' A heat pump imported as a heating unit may carry another service, so
                             ' it is forced back to DHW.
                             If Not TipoServizio = g.Servizio Then
-                                If TipoServizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS Then
+                                If TipoServizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                     g.Servizio = TipoServizio
                                 End If
                             End If
@@ -427,9 +427,9 @@ Public Class ctrImpianto_Wizard_W_New
                         ' An electrically driven heat pump is filed as electric thermal energy,
                         ' otherwise as ambient air energy.
                         If g.PompaElettrica Then
-                            Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIATERMICA_ELETTRICA
+                            Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         Else
-                            Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIAAMBIENTALE_ARIA
+                            Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         End If
                         Dbgen.NomeGeneratore = g.NomeGeneratore
                         Dbgen.Priorita = 1
@@ -459,7 +459,7 @@ Public Class ctrImpianto_Wizard_W_New
                         g.TemperaturaMediaProva = (g.TemperaturaMandataProgetto + g.TemperaturaRitornoProgetto) / 2
                         g.SalvaXML(Dbgen.GUID_XML)
                         Dbgen.GUIDCentraleTermica = gguid
-                        Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                        Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         Dbgen.NomeGeneratore = g.NomeGeneratore
                         Dbgen.Priorita = 1
                         Dbgen.boolAlternato = False
@@ -489,7 +489,7 @@ Public Class ctrImpianto_Wizard_W_New
                 g.boolUtilizzaPerAPE = True
                 g.SalvaXML(Dbgen.GUID_XML)
                 Dbgen.GUIDCentraleTermica = gguid
-                Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ENERGIAELETTRICA
+                Dbgen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                 Dbgen.NomeGeneratore = g.NomeGeneratore
                 Dbgen.Priorita = 1
                 Dbgen.boolAlternato = False
@@ -568,8 +568,8 @@ Public Class ctrImpianto_Wizard_W_New
 
 
         For I As Integer = 0 To Generatori.Count - 1
-            If Generatori(I).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ClimaInvernale OrElse _
-               Generatori(I).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.ClimaInvernale_ClimaEstivo Then
+            If Generatori(I).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO OrElse _
+               Generatori(I).Utilizzo = Archivi.Elementi.Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO Then
             Else
                 Continue For
             End If
@@ -589,7 +589,7 @@ Public Class ctrImpianto_Wizard_W_New
     Private Sub SettaRipartizione(ByRef CT As Archivi.cl_CentraleTermica)
         On Error Resume Next
         CT.RipartisciImpianto = chkRipartisci.Checked
-        CT.TipoRipartizioneImpianto = Archivi.clProgetto.E_RIPARTIZIONE_IMPIANTO.VOLUME
+        CT.TipoRipartizioneImpianto = Archivi.clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_volume_lordo
         CT.ValoreRipartizioneImpianto = txtVolume.Value
 
 

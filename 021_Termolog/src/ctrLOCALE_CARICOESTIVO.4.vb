@@ -288,14 +288,14 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
             r += 1
             'Seleziono la tipologia di illuminazione
             Select Case myStruct.Tipologia
-                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteCircolareStd
-                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteCircolareStd)
-                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteLinestraDecorativa
-                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteLinestraDecorativa)
-                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteCompatta
-                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteCompatta)
-                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteLinearare
-                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteLinearare)
+                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Incandescenza
+                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Incandescenza)
+                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Alogena
+                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Alogena)
+                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza
+                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza)
+                Case Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza
+                    GridListaIlluminazione(r, 1).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza)
             End Select
 
             GridListaIlluminazione(r, 2).CellValue = myStruct.Assorbimento
@@ -346,14 +346,14 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
             ' The display text is matched back to the enum. Text matching none of the four types
             ' leaves Tipologia as New created it.
             Select Case GridListaIlluminazione(r, 1).Text
-                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteCircolareStd)
-                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteCircolareStd
-                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteLinestraDecorativa)
-                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.IncadescenteLinestraDecorativa
-                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteCompatta)
-                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteCompatta
-                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteLinearare)
-                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.FluorescenteLinearare
+                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Incandescenza)
+                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Incandescenza
+                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Alogena)
+                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Alogena
+                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza)
+                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza
+                Case Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza)
+                    MyStruct.Tipologia = Archivi.Edificio.clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza
             End Select
             If GridListaIlluminazione(r, 2).Text = "" Then GridListaIlluminazione(r, 2).CellValue = 0
             If GridListaIlluminazione(r, 3).Text = "" Then GridListaIlluminazione(r, 3).CellValue = 0
@@ -422,7 +422,7 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
         grid.Properties.BackgroundColor = Color.White
         ' Enter moves to the first column of the next row, following the row-by-row entry of a
         ' list.
-        grid.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextRowFirstCol
+        grid.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextRow
 
         If grid Is GridListaIlluminazione Then
             grid(0, 1).Text = My.Resources.Tipologia

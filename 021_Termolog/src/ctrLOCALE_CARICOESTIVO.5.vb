@@ -50,11 +50,11 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
         ' elW stays 0 and the visible hours get zero width.
         Dim elW As Integer = 0
         Select Case ClGlobal.prog.CarichiEstivi_hFunz
-            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._12_ORE
+            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._12
                 elW = grid.Width \ 12
-            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._16_ORE
+            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._16
                 elW = grid.Width \ 16
-            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._24_ORE
+            Case clProgetto.E_ORE_FUNZIONAMENTO_RAFFRESCAMENTO._24
                 elW = grid.Width \ 24
         End Select
 
@@ -433,9 +433,9 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
         ' incandescent/halogen.
         itemsTipologia = New Specialized.StringCollection
         itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.LED))
-        itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.fluorescente_interrato))
-        itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.fluorescente_no_interrato))
-        itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.incand_alogeni))
+        itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza))
+        itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Fluorescenza))
+        itemsTipologia.Add(clLocale_11300.Stringa_TipologiaIlluminazione(clLocale_11300.E_TIPOLOGIA_ILLUMINAZIONE.Alogena))
 
         ToolStripListaIlluminazione.Renderer = New MyRendererToolbarPiatta
         ToolStripListaMacchinari.Renderer = New MyRendererToolbarPiatta

@@ -221,8 +221,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.txtNPersone.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtNPersone, "txtNPersone")
         Me.txtNPersone.Name = "txtNPersone"
-        Me.txtNPersone.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtNPersone.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtNPersone.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtNPersone.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtNPersone.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtNPersone.ValoreMaxValidazione = 0
         Me.txtNPersone.ValoreMinValidazione = 0
@@ -237,7 +237,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         '
         'GridPersonePresenti
         '
-        Me.GridPersonePresenti.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.FocusBoost
+        Me.GridPersonePresenti.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.GridPersonePresenti.AllowDrop = True
         GridBaseStyle1.Name = "Header"
         GridBaseStyle1.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
@@ -266,7 +266,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
                     Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ResizeCells), Syncfusion.Windows.Forms.Grid.GridControllerOptions)
         Me.GridPersonePresenti.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Custom
         Me.GridPersonePresenti.DefaultRowHeight = 18
-        Me.GridPersonePresenti.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.VisualFirstCell
+        Me.GridPersonePresenti.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Top
         Me.GridPersonePresenti.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GridPersonePresenti.GridVisualStyles = Syncfusion.Windows.Forms.GridVisualStyles.Office2007Silver
         Me.GridPersonePresenti.HScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
@@ -371,7 +371,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         '
         'GridIlluminazioneAccesa
         '
-        Me.GridIlluminazioneAccesa.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.FocusBoost
+        Me.GridIlluminazioneAccesa.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.GridIlluminazioneAccesa.AllowDrop = True
         GridBaseStyle5.Name = "Header"
         GridBaseStyle5.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
@@ -400,7 +400,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
                     Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ResizeCells), Syncfusion.Windows.Forms.Grid.GridControllerOptions)
         Me.GridIlluminazioneAccesa.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Custom
         Me.GridIlluminazioneAccesa.DefaultRowHeight = 18
-        Me.GridIlluminazioneAccesa.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.VisualFirstCell
+        Me.GridIlluminazioneAccesa.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Top
         Me.GridIlluminazioneAccesa.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GridIlluminazioneAccesa.GridVisualStyles = Syncfusion.Windows.Forms.GridVisualStyles.Office2007Silver
         Me.GridIlluminazioneAccesa.HScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
@@ -465,7 +465,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         '
         'GridListaIlluminazione
         '
-        Me.GridListaIlluminazione.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.FocusBoost
+        Me.GridListaIlluminazione.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.GridListaIlluminazione.AllowDrop = True
         GridBaseStyle9.Name = "Header"
         GridBaseStyle9.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
@@ -496,7 +496,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.GridListaIlluminazione.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Custom
         Me.GridListaIlluminazione.DefaultRowHeight = 18
         resources.ApplyResources(Me.GridListaIlluminazione, "GridListaIlluminazione")
-        Me.GridListaIlluminazione.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.VisualFirstCell
+        Me.GridListaIlluminazione.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Top
         Me.GridListaIlluminazione.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GridListaIlluminazione.GridVisualStyles = Syncfusion.Windows.Forms.GridVisualStyles.Office2007Silver
         Me.GridListaIlluminazione.HScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
@@ -602,7 +602,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         '
         'GridMacchinariAccesi
         '
-        Me.GridMacchinariAccesi.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.FocusBoost
+        Me.GridMacchinariAccesi.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.GridMacchinariAccesi.AllowDrop = True
         GridBaseStyle13.Name = "Header"
         GridBaseStyle13.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
@@ -631,7 +631,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
                     Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ResizeCells), Syncfusion.Windows.Forms.Grid.GridControllerOptions)
         Me.GridMacchinariAccesi.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Custom
         Me.GridMacchinariAccesi.DefaultRowHeight = 18
-        Me.GridMacchinariAccesi.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.VisualFirstCell
+        Me.GridMacchinariAccesi.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Top
         Me.GridMacchinariAccesi.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GridMacchinariAccesi.GridVisualStyles = Syncfusion.Windows.Forms.GridVisualStyles.Office2007Silver
         Me.GridMacchinariAccesi.HScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
@@ -689,7 +689,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         '
         'GridListaMacchinari
         '
-        Me.GridListaMacchinari.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.FocusBoost
+        Me.GridListaMacchinari.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.GridListaMacchinari.AllowDrop = True
         GridBaseStyle17.Name = "Header"
         GridBaseStyle17.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
@@ -720,7 +720,7 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.GridListaMacchinari.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Custom
         Me.GridListaMacchinari.DefaultRowHeight = 18
         resources.ApplyResources(Me.GridListaMacchinari, "GridListaMacchinari")
-        Me.GridListaMacchinari.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.VisualFirstCell
+        Me.GridListaMacchinari.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Top
         Me.GridListaMacchinari.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GridListaMacchinari.GridVisualStyles = Syncfusion.Windows.Forms.GridVisualStyles.Office2007Silver
         Me.GridListaMacchinari.HScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
@@ -868,8 +868,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         resources.ApplyResources(Me.txtUmidita_C_PreUm, "txtUmidita_C_PreUm")
         Me.txtUmidita_C_PreUm.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtUmidita_C_PreUm.Name = "txtUmidita_C_PreUm"
-        Me.txtUmidita_C_PreUm.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtUmidita_C_PreUm.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtUmidita_C_PreUm.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtUmidita_C_PreUm.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtUmidita_C_PreUm.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtUmidita_C_PreUm.ValoreMaxValidazione = 0
         Me.txtUmidita_C_PreUm.ValoreMinValidazione = 0
@@ -914,8 +914,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         resources.ApplyResources(Me.txtTProgetto_C_PreRaff, "txtTProgetto_C_PreRaff")
         Me.txtTProgetto_C_PreRaff.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtTProgetto_C_PreRaff.Name = "txtTProgetto_C_PreRaff"
-        Me.txtTProgetto_C_PreRaff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtTProgetto_C_PreRaff.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtTProgetto_C_PreRaff.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtTProgetto_C_PreRaff.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtTProgetto_C_PreRaff.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgetto_C_PreRaff.ValoreMaxValidazione = 0
         Me.txtTProgetto_C_PreRaff.ValoreMinValidazione = 0
@@ -983,8 +983,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.txtPortataAria_Inf.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtPortataAria_Inf, "txtPortataAria_Inf")
         Me.txtPortataAria_Inf.Name = "txtPortataAria_Inf"
-        Me.txtPortataAria_Inf.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtPortataAria_Inf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtPortataAria_Inf.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtPortataAria_Inf.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPortataAria_Inf.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPortataAria_Inf.ValoreMaxValidazione = 0
         Me.txtPortataAria_Inf.ValoreMinValidazione = 0
@@ -1021,8 +1021,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.txtBF.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtBF, "txtBF")
         Me.txtBF.Name = "txtBF"
-        Me.txtBF.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtBF.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtBF.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtBF.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtBF.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtBF.ValoreMaxValidazione = 0
         Me.txtBF.ValoreMinValidazione = 0
@@ -1043,8 +1043,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.txtPortataAria_Est.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtPortataAria_Est, "txtPortataAria_Est")
         Me.txtPortataAria_Est.Name = "txtPortataAria_Est"
-        Me.txtPortataAria_Est.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtPortataAria_Est.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtPortataAria_Est.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtPortataAria_Est.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPortataAria_Est.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPortataAria_Est.ValoreMaxValidazione = 0
         Me.txtPortataAria_Est.ValoreMinValidazione = 0
@@ -1109,8 +1109,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.txtTProgetto_C.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtTProgetto_C, "txtTProgetto_C")
         Me.txtTProgetto_C.Name = "txtTProgetto_C"
-        Me.txtTProgetto_C.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtTProgetto_C.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtTProgetto_C.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtTProgetto_C.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtTProgetto_C.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTProgetto_C.ValoreMaxValidazione = 0
         Me.txtTProgetto_C.ValoreMinValidazione = 0
@@ -1123,8 +1123,8 @@ Partial Class ctrLOCALE_CARICOESTIVO
         Me.txtUmidita_C.ForeColor = System.Drawing.SystemColors.WindowText
         resources.ApplyResources(Me.txtUmidita_C, "txtUmidita_C")
         Me.txtUmidita_C.Name = "txtUmidita_C"
-        Me.txtUmidita_C.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NormaleDecimale
-        Me.txtUmidita_C.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NormaleInterno
+        Me.txtUmidita_C.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
+        Me.txtUmidita_C.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtUmidita_C.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtUmidita_C.ValoreMaxValidazione = 0
         Me.txtUmidita_C.ValoreMinValidazione = 0

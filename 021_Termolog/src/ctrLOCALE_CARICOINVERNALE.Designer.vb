@@ -578,7 +578,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
         '
         'gridAltrePortateAria
         '
-        Me.gridAltrePortateAria.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.TextMode
+        Me.gridAltrePortateAria.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.None
         Me.gridAltrePortateAria.AllowDrop = True
         GridBaseStyle1.Name = "Header"
         GridBaseStyle1.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.None)
@@ -606,7 +606,7 @@ Partial Class ctrLOCALE_CARICOINVERNALE
             Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.OleDataSource) _
             Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.OleDropTarget) _
             Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.SelectCells), Syncfusion.Windows.Forms.Grid.GridControllerOptions)
-        Me.gridAltrePortateAria.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Excel2003
+        Me.gridAltrePortateAria.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Standard
         Me.gridAltrePortateAria.DefaultRowHeight = 18
         Me.gridAltrePortateAria.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Down
         Me.gridAltrePortateAria.ForeColor = System.Drawing.SystemColors.ControlText

@@ -259,13 +259,13 @@ Partial Public Class ctrLeZone
         ' is selected, exits before BeginUpdate runs.
         Select Case cmbOrdinamento.SelectedIndex
             Case 0
-                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.ORDINAMENTO_DESCRIZIONE
+                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.Nome_ASC
             Case 1
-                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.ORDINAMENTO_NUMERO_DESTRA
+                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.Nome_DESC
             Case 2
-                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.ORDINAMENTO_NUMERO
+                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.ZONE_Sup_ASC
             Case 3
-                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.ORDINAMENTO_DROPPED
+                metodo = Archivi.Ordinamento.E_TIPO_ORDINAMENTO.ZONE_Sup_DESC
             Case Else
                 Exit Sub
         End Select

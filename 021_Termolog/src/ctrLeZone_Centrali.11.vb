@@ -61,10 +61,10 @@ Partial Public Class ctrLeZone_Centrali
             ' with an empty description.
             If pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)(targetNode.Tag).Ibrida Then
                 Select Case pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)(targetNode.Tag).Servizio
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         CodCentraleTermica = "HC"
                         Descrizione_C_Termica = "Riscaldamento e raffrescamento"
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         CodCentraleTermica = "HCW"
                         Descrizione_C_Termica = "Riscaldamento, raffrescamento e produzione di ACS"
                     Case Else
@@ -75,16 +75,16 @@ Partial Public Class ctrLeZone_Centrali
                 ' heating, C is cooling and W is hot water. A service not listed here leaves the
                 ' code empty.
                 Select Case pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)(targetNode.Tag).Servizio
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         CodCentraleTermica = "C"
                         Descrizione_C_Termica = My.Resources.Raffrescamento
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         CodCentraleTermica = "H"
                         Descrizione_C_Termica = My.Resources.Riscaldamento
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         CodCentraleTermica = "HW"
                         Descrizione_C_Termica = My.Resources.Riscaldamento_e_produzione_di_
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_ACS
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         CodCentraleTermica = "W"
                         Descrizione_C_Termica = My.Resources.produzione_ACS
                     Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_Raffrescamento
@@ -118,7 +118,7 @@ Partial Public Class ctrLeZone_Centrali
                             ' message is shown instead of the specific one.
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS Then
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                                         CorrispondenzaGenerPDC = True
                                         Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, False)
                                         Exit For
@@ -136,7 +136,7 @@ Partial Public Class ctrLeZone_Centrali
                             ' nothing and set BackupGas instead.
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento OrElse
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H OrElse
                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_Raffrescamento OrElse
                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
                                         CorrispondenzaGenerPDC = True
@@ -160,7 +160,7 @@ Partial Public Class ctrLeZone_Centrali
                             ' heating is not enough.
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS OrElse
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW OrElse
                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
@@ -189,7 +189,7 @@ Partial Public Class ctrLeZone_Centrali
                         ElseIf (CodCentraleTermica = "HW") Then
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS Then
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                                         CorrispondenzaGenerPDC = True
                                         Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, False)
                                         Exit For
@@ -203,7 +203,7 @@ Partial Public Class ctrLeZone_Centrali
                         ElseIf (CodCentraleTermica = "HCW") Then
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS OrElse
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW OrElse
                                          .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
@@ -246,7 +246,7 @@ Partial Public Class ctrLeZone_Centrali
                         ElseIf (CodCentraleTermica = "HC") Then
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento OrElse
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H OrElse
                                          .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_Raffrescamento OrElse
                                          .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
                                         CorrispondenzaGenerPDC = True
@@ -267,7 +267,7 @@ Partial Public Class ctrLeZone_Centrali
                         ElseIf (CodCentraleTermica = "HCW") Then
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS OrElse
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW OrElse
                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
@@ -296,7 +296,7 @@ Partial Public Class ctrLeZone_Centrali
                         ElseIf (CodCentraleTermica = "HW") Then
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
-                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS Then
+                                    If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                                         CorrispondenzaGenerPDC = True
                                         Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, False)
                                         Exit For

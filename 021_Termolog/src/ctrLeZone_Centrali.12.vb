@@ -227,11 +227,11 @@ Partial Public Class ctrLeZone_Centrali
         Select Case pEdificio.CentraliTermiche(CType(myNodoCentrale.Tag, Integer)).Servizio
             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.TUTTE
                 Nuovo_Generatore(False, True)
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Nuovo_Generatore(True)
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Nuovo_Generatore(True)
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Nuovo_Generatore()
 
         End Select
@@ -246,11 +246,11 @@ Partial Public Class ctrLeZone_Centrali
         ' sets pSoloRaffrescamento. Index -1 keeps the previous TipoDiGeneratore, with
         ' pSoloRaffrescamento reset.
         Select Case cmbTipoGeneratore.SelectedIndex
-            Case 0 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.CALDAIA
+            Case 0 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE
             Case 1 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.SCAMBIATORE
             Case 2 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
-            Case 3 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE
-            Case 4 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE : pSoloRaffrescamento = True
+            Case 3 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
+            Case 4 : TipoDiGeneratore = frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE : pSoloRaffrescamento = True
         End Select
         ArchivioGeneratori_Mostra()
     End Sub

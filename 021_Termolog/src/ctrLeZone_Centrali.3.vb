@@ -20,7 +20,7 @@ Partial Public Class ctrLeZone_Centrali
     ''' <summary>
     ''' Generators start with the Centrale type until something else sets it.
     ''' </summary>
-    Private TipoDiGeneratore As ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.E_CENTRALE
+    Private TipoDiGeneratore As ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI
     Public inibisciRefresh As Boolean = False
     Public ChiaveElementoAppenaGenerato As String = ""
 

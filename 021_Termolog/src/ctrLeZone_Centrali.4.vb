@@ -90,12 +90,12 @@ Partial Public Class ctrLeZone_Centrali
         'centrali termiche
         For s = 0 To 5
             Select Case s
-                Case 0 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
-                Case 1 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                Case 2 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                Case 3 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.FREDDO
-                Case 4 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_RAFFRESCAMENTO
-                Case 5 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_E_RAFFRESCAMENTO
+                Case 0 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                Case 1 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                Case 2 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                Case 3 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
+                Case 4 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
+                Case 5 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
             End Select
             Dim nodoCatCT = New Node
             nodoCatCT.Style = pStileBoldConBordo
@@ -210,10 +210,10 @@ Partial Public Class ctrLeZone_Centrali
                 ' GetServiziCentraleIbrida returns that value, and under ACS_E_RAFFRESCAMENTO for
                 ' any other result. This overrides the header found from its own Servizio.
                 Dim servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica = listaCentrali.GetServiziCentraleIbrida(lGen)
-                If servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_RAFFRESCAMENTO Then
-                    nx = AdvTree1.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_RAFFRESCAMENTO.ToString, True)
+                If servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC Then
+                    nx = AdvTree1.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC.ToString, True)
                 Else
-                    nx = AdvTree1.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_E_RAFFRESCAMENTO.ToString, True)
+                    nx = AdvTree1.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW.ToString, True)
                 End If
                 If nx.Length > 0 Then nnx = nx(0)
 
@@ -223,7 +223,7 @@ Partial Public Class ctrLeZone_Centrali
                 ' Select. For a heating plant with code "H1" on a hydronic system this reads "H1
                 ' (SISTEMA_IDRONICO)". Hybrid plants show bare codes.
                 Select Case lGen.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.FREDDO
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         sistemaImp = pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Codice & " (" & pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Tipologia.ToString
                         nodo.Image = Archivi.My.Resources.Resources.raffrescamento_generazione16
                         Select Case pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Tipologia
@@ -232,7 +232,7 @@ Partial Public Class ctrLeZone_Centrali
                             Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_DIRETTO : curImage = Archivi.My.Resources.Resources.diretto_freddo_16
 
                         End Select
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         sistemaImp = pEdificio.SistemiImpiantistici_H.Find(lGen.GUID_SI_H).Codice & " (" & pEdificio.SistemiImpiantistici_H.Find(lGen.GUID_SI_H).Tipologia.ToString
                         nodo.Image = Archivi.My.Resources.Resources.riscaldamento_generazione16
 
@@ -242,12 +242,12 @@ Partial Public Class ctrLeZone_Centrali
                             Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_DIRETTO : curImage = Archivi.My.Resources.Resources.diretto_caldo_16
 
                         End Select
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         sistemaImp = pEdificio.SistemiImpiantistici_H.Find(lGen.GUID_SI_H).Codice
                         sistemaImp &= "+" & pEdificio.SistemiImpiantistici_W.Find(lGen.GUID_SI_W).Codice & " (" & My.Resources.hydro
                         nodo.Image = Archivi.My.Resources.Resources.riscaldamento_generazione16
                         curImage = Archivi.My.Resources.Resources.idronico_caldo_16
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         sistemaImp = pEdificio.SistemiImpiantistici_W.Find(lGen.GUID_SI_W).Codice & " (" & My.Resources.hydro
                         nodo.Image = Archivi.My.Resources.Resources.acs_generazione16
                         curImage = Archivi.My.Resources.Resources.idronico_caldo_16
@@ -335,7 +335,7 @@ Partial Public Class ctrLeZone_Centrali
                     ' On a reused hybrid node, a reversible heat pump (absorption or vapour
                     ' compression) with a GUIDPDCReversibile and boolReversibile set is the same
                     ' unit the partner plant already listed. Its node is still built but hidden.
-                    If Not CentraleNode AndAlso (lGG.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ASSORB Or lGG.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPR_VAP) AndAlso lGG.GUIDPDCReversibile <> "" AndAlso lGG.boolReversibile Then nas = True
+                    If Not CentraleNode AndAlso (lGG.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or lGG.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) AndAlso lGG.GUIDPDCReversibile <> "" AndAlso lGG.boolReversibile Then nas = True
 
 
                     Dim nGen As New Node
@@ -360,18 +360,18 @@ Partial Public Class ctrLeZone_Centrali
                     ' whether it has a storage. A cogenerator only gets its label and never brings
                     ' a storage node.
                     Select Case lGG.Categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERATORE
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                             nGen.Cells.Add(New Cell("Cogeneratore"))
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_BIOMASSA
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             nGen.Cells.Add(New Cell("Generatore a biomassa"))
 
-                            Dim nCog As New clGeneratore_Biomassa(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                            Dim nCog As New clGeneratore_Biomassa(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                             nCog.CaricaDaXML(lGG.GUID_XML, lGen.GUID)
                             nGen.Text = CType(nCog, clGeneratoreBase_XML).NomeGeneratore
                             boolAccumulo = CType(nCog, clGeneratoreBase_XML).boolHoAccumulo_2013
                             guidaAcc = CType(nCog, clGeneratoreBase_XML).GUID_ACCUMULO_2013
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_ENERGIA_ELETTRICA
-                            Dim nCog As New clGeneratore_EnergiaElettrica(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
+                            Dim nCog As New clGeneratore_EnergiaElettrica(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                             nCog.CaricaDaXML(lGG.GUID_XML, lGen.GUID)
                             nGen.Text = CType(nCog, clGeneratoreBase_XML).NomeGeneratore
                             ' cmbTipoGeneratore 0 is labelled as Joule effect; every other value
@@ -384,38 +384,38 @@ Partial Public Class ctrLeZone_Centrali
                             boolAccumulo = CType(nCog, clGeneratoreBase_XML).boolHoAccumulo_2013
                             guidaAcc = CType(nCog, clGeneratoreBase_XML).GUID_ACCUMULO_2013
 
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_GAS
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             nGen.Cells.Add(New Cell("Generatore a gas o combustibile fossile"))
-                            Dim nGas As New clGeneratore_Gas_CombustibileFossile(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO, 2000)
+                            Dim nGas As New clGeneratore_Gas_CombustibileFossile(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
                             nGas.CaricaDaXML(lGG.GUID_XML, lGen.GUID)
                             nGen.Text = CType(nGas, clGeneratoreBase_XML).NomeGeneratore
                             boolAccumulo = CType(nGas, clGeneratoreBase_XML).boolHoAccumulo_2013
                             guidaAcc = CType(nGas, clGeneratoreBase_XML).GUID_ACCUMULO_2013
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPR_VAP
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             If lGG.GUIDPDCReversibile <> "" Then
                                 nGen.Cells.Add(New Cell("PDC reversibile"))
                             Else
                                 nGen.Cells.Add(New Cell("Pompa di calore a compressione di vapore"))
                             End If
-                            Dim nPDC As New clPompaDiCalore(folderTemp, lGen.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPR_VAP, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                            Dim nPDC As New clPompaDiCalore(folderTemp, lGen.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                             nPDC.CaricaDaXML(lGG.GUID_XML, lGen.GUID)
                             nGen.Text = CType(nPDC, clGeneratoreBase_XML).NomeGeneratore
                             boolAccumulo = CType(nPDC, clGeneratoreBase_XML).boolHoAccumulo_2013
                             guidaAcc = CType(nPDC, clGeneratoreBase_XML).GUID_ACCUMULO_2013
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ASSORB
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             If lGG.GUIDPDCReversibile <> "" Then
                                 nGen.Cells.Add(New Cell("PDC reversibile"))
                             Else
                                 nGen.Cells.Add(New Cell("Pompa di calore ad assorbimento"))
                             End If
-                            Dim nPDC As New clPompaDiCalore(folderTemp, lGen.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPR_VAP, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                            Dim nPDC As New clPompaDiCalore(folderTemp, lGen.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                             nPDC.CaricaDaXML(lGG.GUID_XML, lGen.GUID)
                             nGen.Text = CType(nPDC, clGeneratoreBase_XML).NomeGeneratore
                             boolAccumulo = CType(nPDC, clGeneratoreBase_XML).boolHoAccumulo_2013
                             guidaAcc = CType(nPDC, clGeneratoreBase_XML).GUID_ACCUMULO_2013
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                             nGen.Cells.Add(New Cell("Teleriscaldamento"))
-                            Dim nTele As New clTeleriscaldamento(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                            Dim nTele As New clTeleriscaldamento(folderTemp, lGen.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                             nTele.CaricaDaXML(lGG.GUID_XML, lGen.GUID)
                             nGen.Text = CType(nTele, clGeneratoreBase_XML).NomeGeneratore
                             boolAccumulo = CType(nTele, clGeneratoreBase_XML).boolHoAccumulo_2013
@@ -456,10 +456,10 @@ Partial Public Class ctrLeZone_Centrali
                             ' The cell reads "code - service", e.g. "H1 - Risc"; with no code only
                             ' the service word is shown.
                             Select Case nnAcc.Servizio
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.FREDDO : servCorrente = "Raff" : sistemaImp = pEdificio.SistemiImpiantistici_C.Find(nnAcc.GUID_SI_C).Codice
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO : servCorrente = "Risc" : sistemaImp = pEdificio.SistemiImpiantistici_H.Find(nnAcc.GUID_SI_H).Codice
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS : servCorrente = "Risc+ACS" : sistemaImp = pEdificio.SistemiImpiantistici_H.Find(nnAcc.GUID_SI_H).Codice
-                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS : servCorrente = "ACS" : sistemaImp = pEdificio.SistemiImpiantistici_W.Find(nnAcc.GUID_SI_W).Codice
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C : servCorrente = "Raff" : sistemaImp = pEdificio.SistemiImpiantistici_C.Find(nnAcc.GUID_SI_C).Codice
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H : servCorrente = "Risc" : sistemaImp = pEdificio.SistemiImpiantistici_H.Find(nnAcc.GUID_SI_H).Codice
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW : servCorrente = "Risc+ACS" : sistemaImp = pEdificio.SistemiImpiantistici_H.Find(nnAcc.GUID_SI_H).Codice
+                                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W : servCorrente = "ACS" : sistemaImp = pEdificio.SistemiImpiantistici_W.Find(nnAcc.GUID_SI_W).Codice
                             End Select
                             If sistemaImp <> "" Then servCorrente = sistemaImp & " - " & servCorrente
                         End If
@@ -512,12 +512,12 @@ Partial Public Class ctrLeZone_Centrali
         'rimuovo le eventuali centrali senza servizio
         For s = 0 To 5
             Select Case s
-                Case 0 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO
-                Case 1 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                Case 2 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                Case 3 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.FREDDO
-                Case 4 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_RAFFRESCAMENTO
-                Case 5 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_E_RAFFRESCAMENTO
+                Case 0 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                Case 1 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                Case 2 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                Case 3 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
+                Case 4 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
+                Case 5 : scat = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
             End Select
             Dim nx = AdvTree1.Nodes.Find("X" & scat.ToString, True)
 
@@ -604,7 +604,7 @@ Partial Public Class ctrLeZone_Centrali
             psi = Nothing
             Select Case pEdificio.UTA(m).Servizio
                 Case Archivi.cl_UTA.E_SERVIZIO_UTA.FREDDO : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(pEdificio.UTA(m).GUID_SI_C)
-                Case Archivi.cl_UTA.E_SERVIZIO_UTA.RISCALDAMENTO : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(pEdificio.UTA(m).GUID_SI_H)
+                Case Archivi.cl_UTA.E_SERVIZIO_UTA.H : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(pEdificio.UTA(m).GUID_SI_H)
                 ' Heating-and-cooling units take their system code from the cooling systems.
                 Case Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_E_RAFFRESCAMENTO : servCorrente = "Risc+Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(pEdificio.UTA(m).GUID_SI_C)
             End Select
@@ -725,10 +725,10 @@ Partial Public Class ctrLeZone_Centrali
                 sistemaImp = ""
                 psi = Nothing
                 Select Case ac.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.FREDDO : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(ac.GUID_SI_C)
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(ac.GUID_SI_H)
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS : servCorrente = "Risc+ACS" : psi = pEdificio.SistemiImpiantistici_H.Find(ac.GUID_SI_H)
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS : servCorrente = "ACS" : psi = pEdificio.SistemiImpiantistici_W.Find(ac.GUID_SI_W)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(ac.GUID_SI_C)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(ac.GUID_SI_H)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW : servCorrente = "Risc+ACS" : psi = pEdificio.SistemiImpiantistici_H.Find(ac.GUID_SI_H)
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W : servCorrente = "ACS" : psi = pEdificio.SistemiImpiantistici_W.Find(ac.GUID_SI_W)
                 End Select
                 If psi Is Nothing Then
                     nodoAcc.Cells.Add(New Cell(servCorrente))
@@ -819,10 +819,10 @@ Partial Public Class ctrLeZone_Centrali
             sistemaImp = ""
             psi = Nothing
             Select Case listaAccumuli(m).Servizio
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.FREDDO : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(listaAccumuli(m).GUID_SI_C)
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(listaAccumuli(m).GUID_SI_H)
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS : servCorrente = "Risc+ACS" : psi = pEdificio.SistemiImpiantistici_H.Find(listaAccumuli(m).GUID_SI_H)
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS : servCorrente = "ACS" : psi = pEdificio.SistemiImpiantistici_W.Find(listaAccumuli(m).GUID_SI_W)
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(listaAccumuli(m).GUID_SI_C)
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(listaAccumuli(m).GUID_SI_H)
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW : servCorrente = "Risc+ACS" : psi = pEdificio.SistemiImpiantistici_H.Find(listaAccumuli(m).GUID_SI_H)
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W : servCorrente = "ACS" : psi = pEdificio.SistemiImpiantistici_W.Find(listaAccumuli(m).GUID_SI_W)
             End Select
 
             If psi Is Nothing Then
@@ -841,16 +841,16 @@ Partial Public Class ctrLeZone_Centrali
             ' a solar-thermal storage already sits under that plant, or the plant has no node. In
             ' those cases the storage falls back to the generic header and its Tipo is rewritten
             ' to GENERICO_ACCUMULO on the storage object itself, not only in the tree.
-            If listaAccumuli(m).Tipo = Archivi.cl_Accumulo.E_TIPO.SERVIZI_DEFINITII_NELL_ALLEGATO_II Then
+            If listaAccumuli(m).Tipo = Archivi.cl_Accumulo.E_TIPO.Centrale Then
                 If CentraleTermica_AccumuloBivalente.ContainsKey("C|" & listaAccumuli(m).GUIDCentrale) Then
 
                     nodoAccumuli.Nodes.Add(nodo)
-                    listaAccumuli(m).Tipo = Archivi.cl_Accumulo.E_TIPO.GENERICO_ACCUMULO
+                    listaAccumuli(m).Tipo = Archivi.cl_Accumulo.E_TIPO.NonDefinito
                 Else
                     Dim cc As Node = Me.AdvTree1.FindNodeByName("C|" & listaAccumuli(m).GUIDCentrale)
                     If cc Is Nothing Then
                         nodoAccumuli.Nodes.Add(nodo)
-                        listaAccumuli(m).Tipo = Archivi.cl_Accumulo.E_TIPO.GENERICO_ACCUMULO
+                        listaAccumuli(m).Tipo = Archivi.cl_Accumulo.E_TIPO.NonDefinito
                     Else
                         'devo correggere l'immagine
                         nodo.Image = Archivi.My.Resources.Resources.accumulo_16

@@ -313,25 +313,25 @@ Partial Public Class ctrLeZone_Centrali
 
                 ' Categories not listed here leave pStato as it was before this selection.
                 Select Case categoria
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_COGENERATORE
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_BIOMASSA
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Combustione
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_COMBUSTIONE
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         ' Heat pumps and chillers share this rule: they get the cooling state only
                         ' when the selected plant's service is CentraleFrigorifera, otherwise the
                         ' heat pump state.
-                        If pEdificio.CentraliTermiche.Find(pGUIDCentraleSelezionata).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleFrigorifera Then
+                        If pEdificio.CentraliTermiche.Find(pGUIDCentraleSelezionata).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                             pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA_RAFFRESCAMENTO
                         Else
                             pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA
                         End If
 
 
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Frigorifero
-                        If pEdificio.CentraliTermiche.Find(pGUIDCentraleSelezionata).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentraleFrigorifera Then
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
+                        If pEdificio.CentraliTermiche.Find(pGUIDCentraleSelezionata).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                             pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA_RAFFRESCAMENTO
                         Else
                             pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA
@@ -339,7 +339,7 @@ Partial Public Class ctrLeZone_Centrali
 
                     Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_TELERISCALDAMENTO
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricoAuxilioTermodinamici
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_ELETTRICO
                 End Select
                 ' The second argument is True when the generator is the only child of its parent

@@ -28,7 +28,7 @@ Partial Public Class ctrLeZone_Centrali
 
         Dim gen As Archivi.clGeneratoreBase_XML
         Select Case categoria
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_Biomassa
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
 
                 VerificaEsistenza("CtrGEN_Biomassa1")
                 gen = New Archivi.clGeneratore_Biomassa(folderTemp, Guid_Appartenenza, tipo)
@@ -37,7 +37,7 @@ Partial Public Class ctrLeZone_Centrali
                 ' The loaded service is kept only for a heating plant whose generator serves
                 ' heating or hot water. In every other case the plant's service overwrites it.
                 ' This must run after CaricaDaXML, or the XML value would win.
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo
@@ -61,14 +61,14 @@ Partial Public Class ctrLeZone_Centrali
                 controlloDelgeneratore = CtrGEN_Biomassa1
 
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_Cogeneratori
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 VerificaEsistenza("CtrGEN_Cogeneratori1")
                 gen = New Archivi.clCogeneratori(folderTemp, Guid_Appartenenza, tipo)
 
 
                 gen.CaricaDaXML(Guid_xml, Guid_Appartenenza)
 
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo
@@ -79,19 +79,19 @@ Partial Public Class ctrLeZone_Centrali
                 CtrGEN_Cogeneratori1.BringToFront()
                 controlloDelgeneratore = CtrGEN_Cogeneratori1
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_Combustione
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 VerificaEsistenza("CtrGEN_Combustione1")
                 gen = New Archivi.clGeneratore_Gas_CombustibileFossile(folderTemp, Guid_Appartenenza, tipo, 2000)
 
                 ' This runs before CaricaDaXML, so a value stored in the XML replaces this
                 ' default. "And" does not short-circuit, so the plant lookup runs even when hot
                 ' water is centralised.
-                If Not pEdificio.CENTRALIZZATO_ACS And pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(Guid_Appartenenza).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_ACS Then
+                If Not pEdificio.CENTRALIZZATO_ACS And pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(Guid_Appartenenza).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                     CType(gen, Archivi.clGeneratore_Gas_CombustibileFossile).prospetto31_GeneratoreDiRelazione = pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(Guid_Appartenenza).bool31
                 End If
                 gen.CaricaDaXML(Guid_xml, Guid_Appartenenza)
 
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo
@@ -102,9 +102,9 @@ Partial Public Class ctrLeZone_Centrali
                 CtrGEN_Combustione1.Visible = True
                 CtrGEN_Combustione1.BringToFront()
                 controlloDelgeneratore = CtrGEN_Combustione1
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_PompaCalore
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
-                gen = New Archivi.clPompaDiCalore(folderTemp, Guid_Appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_PompaCalore, tipo)
+                gen = New Archivi.clPompaDiCalore(folderTemp, Guid_Appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, tipo)
                 ' Guid_xml may hold two ids joined by "|", the second being the hybrid partner.
                 ' For "a|b", "a" loads this heat pump and "b" loads the partner. Without "|",
                 ' Split returns the whole string and genIbrido stays Nothing.
@@ -117,11 +117,11 @@ Partial Public Class ctrLeZone_Centrali
                     Dim GuidAppartenenzaIbrida As String = Archivi.ClGlobal.edificio.CentraliTermiche.Find(Guid_Appartenenza).GuidIbrida
 
 
-                    genIbrido = New Archivi.clPompaDiCalore(folderTemp, GuidAppartenenzaIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_PompaCalore, tipo)
+                    genIbrido = New Archivi.clPompaDiCalore(folderTemp, GuidAppartenenzaIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, tipo)
                     genIbrido.CaricaDaXML(Guid_xml.Split("|")(1), GuidAppartenenzaIbrida)
                 End If
 
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo
@@ -130,7 +130,7 @@ Partial Public Class ctrLeZone_Centrali
                 Dim CT As Archivi.cl_CentraleTermica = pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(Guid_Appartenenza)
 
                 'gestione della pompa di calore orizzontale/ verticale
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_WC Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                     'pompa di calore in raffrescamento
 
                     If NUOVO AndAlso CT IsNot Nothing Then
@@ -138,7 +138,7 @@ Partial Public Class ctrLeZone_Centrali
                         ' found. A hydronic system gives a water pump, otherwise an air pump. The
                         ' temperature table is rebuilt after the fluid is set.
                         If pEdificio.SistemiImpiantistici_C.Find(CT.GUID_SI_C) IsNot Nothing Then
-                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_C.Find(CT.GUID_SI_C), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Acqua, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Aria)
+                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_C.Find(CT.GUID_SI_C), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua, Archivi.clPompaDiCalore.E_FluidoPompa.x_aria)
                             CType(gen, Archivi.clPompaDiCalore).CreaTabellaTemperature()
                         End If
                     End If
@@ -152,10 +152,10 @@ Partial Public Class ctrLeZone_Centrali
 
                     If NUOVO AndAlso CT IsNot Nothing Then
                         If pEdificio.SistemiImpiantistici_H.Find(CT.GUID_SI_H) IsNot Nothing Then
-                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_H.Find(CT.GUID_SI_H), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Acqua, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Aria)
+                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_H.Find(CT.GUID_SI_H), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua, Archivi.clPompaDiCalore.E_FluidoPompa.x_aria)
                             ' A water pump also takes the same WC system as its hot sink.
                             ' CreaTabellaTemperature must follow both assignments.
-                            If CType(gen, Archivi.clPompaDiCalore).FluidoPompa = Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Acqua Then CType(gen, Archivi.clPompaDiCalore).TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.StessoSistemaImpiantisticoWC
+                            If CType(gen, Archivi.clPompaDiCalore).FluidoPompa = Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua Then CType(gen, Archivi.clPompaDiCalore).TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.Con_Accumulo
 
                             CType(gen, Archivi.clPompaDiCalore).CreaTabellaTemperature()
                         End If
@@ -172,9 +172,9 @@ Partial Public Class ctrLeZone_Centrali
                 CT = Nothing
 
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_PompaCaloreAria
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
-                gen = New Archivi.clPompaDiCalore(folderTemp, Guid_Appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_PompaCaloreAria, tipo)
+                gen = New Archivi.clPompaDiCalore(folderTemp, Guid_Appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, tipo)
                 gen.CaricaDaXML(Guid_xml.Split("|")(0), Guid_Appartenenza)
 
 
@@ -183,11 +183,11 @@ Partial Public Class ctrLeZone_Centrali
                     Dim GuidAppartenenzaIbrida As String = Archivi.ClGlobal.edificio.CentraliTermiche.Find(Guid_Appartenenza).GuidIbrida
                     ' The hybrid partner is built with category GEN_PompaCalore here too, not
                     ' GEN_PompaCaloreAria.
-                    genIbrido = New Archivi.clPompaDiCalore(folderTemp, GuidAppartenenzaIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_PompaCalore, tipo)
+                    genIbrido = New Archivi.clPompaDiCalore(folderTemp, GuidAppartenenzaIbrida, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, tipo)
                     genIbrido.CaricaDaXML(Guid_xml.Split("|")(1), GuidAppartenenzaIbrida)
                 End If
 
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo
@@ -196,12 +196,12 @@ Partial Public Class ctrLeZone_Centrali
                 Dim CT As Archivi.cl_CentraleTermica = pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(Guid_Appartenenza)
 
                 'gestione della pompa di calore orizzontale/ verticale
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_WC Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                     'pompa di calore in raffrescamento
 
                     If NUOVO AndAlso CT IsNot Nothing Then
                         If pEdificio.SistemiImpiantistici_C.Find(CT.GUID_SI_C) IsNot Nothing Then
-                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_C.Find(CT.GUID_SI_C), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Acqua, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Aria)
+                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_C.Find(CT.GUID_SI_C), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua, Archivi.clPompaDiCalore.E_FluidoPompa.x_aria)
                             CType(gen, Archivi.clPompaDiCalore).CreaTabellaTemperature()
                         End If
                     End If
@@ -216,8 +216,8 @@ Partial Public Class ctrLeZone_Centrali
 
                     If NUOVO AndAlso CT IsNot Nothing Then
                         If pEdificio.SistemiImpiantistici_H.Find(CT.GUID_SI_H) IsNot Nothing Then
-                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_H.Find(CT.GUID_SI_H), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Acqua, Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Aria)
-                            If CType(gen, Archivi.clPompaDiCalore).FluidoPompa = Archivi.clPompaDiCalore.E_FluidoPompa.Ad_Acqua Then CType(gen, Archivi.clPompaDiCalore).TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.StessoSistemaImpiantisticoWC
+                            CType(gen, Archivi.clPompaDiCalore).FluidoPompa = IIf(CType(pEdificio.SistemiImpiantistici_H.Find(CT.GUID_SI_H), Archivi.cl_SistemaImpiantistico).IsIdronico, Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua, Archivi.clPompaDiCalore.E_FluidoPompa.x_aria)
+                            If CType(gen, Archivi.clPompaDiCalore).FluidoPompa = Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua Then CType(gen, Archivi.clPompaDiCalore).TipoPozzoCaldo_RISC = Archivi.clPompaDiCalore.e_Tipo_PozzoCaldo.Con_Accumulo
 
                             CType(gen, Archivi.clPompaDiCalore).CreaTabellaTemperature()
                         End If
@@ -233,13 +233,13 @@ Partial Public Class ctrLeZone_Centrali
                 CT = Nothing
 
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_Teleriscaldamento
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                 VerificaEsistenza("CtrGEN_Teleriscaldamento1")
 
                 gen = New Archivi.clTeleriscaldamento(folderTemp, Guid_Appartenenza, tipo)
                 gen.CaricaDaXML(Guid_xml, Guid_Appartenenza)
 
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo
@@ -250,11 +250,11 @@ Partial Public Class ctrLeZone_Centrali
                 CtrGEN_Teleriscaldamento1.Visible = True
                 CtrGEN_Teleriscaldamento1.BringToFront()
                 controlloDelgeneratore = CtrGEN_Teleriscaldamento1
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_EnergiaElettrica
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                 VerificaEsistenza("CtrGEN_Elettrico1")
                 gen = New Archivi.clGeneratore_EnergiaElettrica(folderTemp, Guid_Appartenenza, tipo)
                 gen.CaricaDaXML(Guid_xml, Guid_Appartenenza)
-                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CENTRALE_TERMICA_H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
+                If tipo = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso (gen.Serve_H OrElse gen.Serve_W) Then
                     'nessuna variante richiesta
                 Else
                     gen.Servizio = tipo

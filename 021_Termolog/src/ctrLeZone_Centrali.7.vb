@@ -362,7 +362,7 @@ Partial Public Class ctrLeZone_Centrali
 
         If pIdSelezionato <> -1 Then
             ' Tanks of type c_GENERATORE belong to a generator and are never duplicated here.
-            If CType(pEdificio.Get_Accumuli_Attivi("STATODIFATTO").Item(pIdSelezionato), Archivi.cl_Accumulo).Tipo = cl_Accumulo.E_TIPO.c_GENERATORE Then
+            If CType(pEdificio.Get_Accumuli_Attivi("STATODIFATTO").Item(pIdSelezionato), Archivi.cl_Accumulo).Tipo = cl_Accumulo.E_TIPO.Puffer Then
 
 
                 MsgBox("Questo accumulo è di un generatore e non posso duplicarlo", _

@@ -138,16 +138,16 @@ Partial Public Class ctrLeZone_Centrali
 
             ' The ByVal arguments are overwritten from the plant's service. Entrambi counts as
             ' heating only. A service not listed here keeps the caller's values.
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Entrambi, _
-                 Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_Riscaldamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, _
+                 Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Riscaldamento = True
                 raffrescamento = False
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_ACS
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Riscaldamento = False
                 raffrescamento = False
 
-            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Solo_Raffrescamento
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Riscaldamento = False
                 raffrescamento = True
 
@@ -186,20 +186,20 @@ Partial Public Class ctrLeZone_Centrali
             ' earlier state.
             SelezionatoGeneratore(True, .NuovoGen_guid_xml, .NuovoGen_guid_Centrale, .NuovoGen_categoria)
             Select Case .NuovoGen_categoria
-                Case E_CATEGORIA_GENERATORE.Cogeneratore
+                Case E_CATEGORIA_GENERATORE.COGENERAZIONE
                     pStato = E_COSA_STO_FACENDO.E_GENERATORE_COGENERATORE
                     ' Only the cogeneration editor is marked modified on creation.
                     CtrGEN_Cogeneratori1.Modificato = True
-                Case E_CATEGORIA_GENERATORE.Biomassa
+                Case E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     pStato = E_COSA_STO_FACENDO.E_GENERATORE_BIOMASSA
 
-                Case E_CATEGORIA_GENERATORE.Elettrico
+                Case E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                     pStato = E_COSA_STO_FACENDO.E_GENERATORE_ELETTRICO
 
                 Case E_CATEGORIA_GENERATORE.Minieolico
                     pStato = E_COSA_STO_FACENDO.E_GENERATORE_MINIEOLICO
 
-                Case E_CATEGORIA_GENERATORE.Combustione
+                Case E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     pStato = E_COSA_STO_FACENDO.E_GENERATORE_COMBUSTIONE
 
                 ' Both heat pump categories are handled the same way.
@@ -211,7 +211,7 @@ Partial Public Class ctrLeZone_Centrali
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA
                     End If
 
-                Case E_CATEGORIA_GENERATORE.PompaCalore
+                Case E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     If raffrescamento Then
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA_RAFFRESCAMENTO
                         CtrGEN_PompaCalore_Raffrescamento.CtrPompaDiCalore1.CambiaModo(False, True, False, False)

@@ -247,37 +247,37 @@ Partial Public Class ctrLeZone_Centrali
                 Case btnFiltro_H.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.Riscaldamento
                     Continue For
 
-                Case btnFiltro_HW.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RiscaldamentoSanitario
+                Case btnFiltro_HW.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RISCALDAMENTO_ACS
                     Continue For
 
-                Case btnFiltro_W.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.Sanitario
+                Case btnFiltro_W.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.ACS
                     Continue For
                 Case btnFiltro_C.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.Raffrescamento
                     Continue For
 
-                Case btnFiltro_HC.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RiscaldamentoRaffrescamento
+                Case btnFiltro_HC.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO
                     Continue For
 
-                Case btnFiltro_HCW.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RiscaldamentoSanitarioRaffrescamento
+                Case btnFiltro_HCW.Checked AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS
                     Continue For
             End Select
 
             ' The cooling-only restriction is applied on top of the button filters.
             If pSoloRaffrescamento Then
-                If gen.Utilizzo <> Generatore.E_UTILIZZO.Raffrescamento AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RiscaldamentoRaffrescamento AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RiscaldamentoSanitarioRaffrescamento Then Continue For
+                If gen.Utilizzo <> Generatore.E_UTILIZZO.Raffrescamento AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO AndAlso gen.Utilizzo <> Generatore.E_UTILIZZO.RISCALDAMENTO_RAFFRESCAMENTO_ACS Then Continue For
             End If
 
             ' The type combo is used only when no generator type was preset. Index 0 applies no
             ' filter. A biomass preset is matched against boiler systems.
-            If TipoDiGeneratore = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NESSUNO Then
+            If TipoDiGeneratore = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI Then
 
                 Select Case cmbTipoGeneratore.SelectedIndex
                     Case 0
 
                     Case 1
-                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.Caldaia Then Continue For
+                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE Then Continue For
                     Case 2
-                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.PompaCalore Then Continue For
+                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE Then Continue For
                     Case 3
                         If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.Cogeneratore Then Continue For
                 End Select
@@ -286,13 +286,13 @@ Partial Public Class ctrLeZone_Centrali
 
                 Select Case TipoDiGeneratore
 
-                    Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.PDC
-                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.PompaCalore Then Continue For
-                    Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.Caldaia,
-                                                    ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.Bomassa
-                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.Caldaia Then Continue For
+                    Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
+                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE Then Continue For
+                    Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE,
+                                                    ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
+                        If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE Then Continue For
 
-                    Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.Cogeneratore
+                    Case ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COGENERATORI
 
                         If gen.SistemaGenerazione <> Generatore.E_SISTEMA_GENERAZIONE.Cogeneratore Then Continue For
                 End Select

@@ -215,13 +215,13 @@ Partial Public Class ctrMotoreOrario_Calcolo
 				If nodoZona Is Nothing Then Continue For
 				Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.caricaEssenziali(.GUIDZona, Mode, asheprae140)
 				Select Case Mode
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.T_Reale
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.REALE
 						Tooltip = "P=reale"
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.F_Puro
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
 						Tooltip = "free floating"
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Scheda
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
 						Tooltip = "P=∞, schedule 24h"
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Reale
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
 						Tooltip = "P=∞, schedule reale"
 				End Select
 				' The last cell holds the calculation mode text, added as the second cell in
@@ -250,13 +250,13 @@ Partial Public Class ctrMotoreOrario_Calcolo
 				For l As Integer = 1 To Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i).numLoc
 					Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.caricaEssenziali(.GUIDZona & "_" & Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i).Locali_GUID(l), Mode, asheprae140)
 					Select Case Mode
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.T_Reale
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.REALE
 							Tooltip = "P=reale"
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.F_Puro
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
 							Tooltip = "free floating"
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Scheda
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
 							Tooltip = "P=∞, schedule 24h"
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Reale
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
 							Tooltip = "P=∞, schedule reale"
 					End Select
 
@@ -364,13 +364,13 @@ Partial Public Class ctrMotoreOrario_Calcolo
 
 				Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.caricaEssenziali(.GUIDZona, Mode, isAsheprae140)
 				Select Case Mode
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.T_Reale
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.REALE
 						Tooltip = "P=reale"
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.F_Puro
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
 						Tooltip = "free floating"
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Scheda
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
 						Tooltip = "P=∞, Profilo 24h"
-					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Reale
+					Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
 						Tooltip = "P=∞, Profilo reale"
 				End Select
 				' The mode text is shown in brackets in a second cell. AggiornaZone later
@@ -403,13 +403,13 @@ Partial Public Class ctrMotoreOrario_Calcolo
 
 					Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.caricaEssenziali(.GUIDZona & "_" & Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i).Locali_GUID(l), Mode, isAsheprae140)
 					Select Case Mode
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.T_Reale
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.REALE
 							Tooltip = "P=reale"
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.F_Puro
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
 							Tooltip = "free floating"
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Scheda
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
 							Tooltip = "P=∞, schedule 24h"
-						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.C_Reale
+						Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
 							Tooltip = "P=∞, schedule reale"
 					End Select
 					nodoLoc.Cells.Add(New DevComponents.AdvTree.Cell(String.Format("({0})", Tooltip)))

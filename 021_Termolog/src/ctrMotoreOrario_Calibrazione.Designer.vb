@@ -107,7 +107,7 @@ Partial Class ctrMotoreOrario_Calibrazione
         '
         'gridComb1
         '
-        Me.gridComb1.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.EnterDown
+        Me.gridComb1.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Down
         Me.gridComb1.AllowDrop = True
         GridBaseStyle1.Name = "Standard"
         GridBaseStyle1.StyleInfo.Font.Facename = "Tahoma"
@@ -143,8 +143,8 @@ Partial Class ctrMotoreOrario_Calibrazione
         Me.gridComb1.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.gridComb1.RowCount = 7
         Me.gridComb1.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
-        Me.gridComb1.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeCoveredCells
-        Me.gridComb1.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideFocusBorder
+        Me.gridComb1.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsRangeStylesIntoCode
+        Me.gridComb1.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideAlways
         Me.gridComb1.Size = New System.Drawing.Size(740, 200)
         Me.gridComb1.SmartSizeBox = False
         Me.gridComb1.TabIndex = 92
@@ -155,7 +155,7 @@ Partial Class ctrMotoreOrario_Calibrazione
         '
         'gridComb2
         '
-        Me.gridComb2.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.EnterDown
+        Me.gridComb2.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Down
         Me.gridComb2.AllowDrop = True
         GridBaseStyle5.Name = "Standard"
         GridBaseStyle5.StyleInfo.Font.Facename = "Tahoma"
@@ -191,8 +191,8 @@ Partial Class ctrMotoreOrario_Calibrazione
         Me.gridComb2.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.gridComb2.RowCount = 7
         Me.gridComb2.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
-        Me.gridComb2.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeCoveredCells
-        Me.gridComb2.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideFocusBorder
+        Me.gridComb2.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsRangeStylesIntoCode
+        Me.gridComb2.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideAlways
         Me.gridComb2.Size = New System.Drawing.Size(740, 200)
         Me.gridComb2.SmartSizeBox = False
         Me.gridComb2.TabIndex = 93
@@ -203,7 +203,7 @@ Partial Class ctrMotoreOrario_Calibrazione
         '
         'gridComb3
         '
-        Me.gridComb3.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.EnterDown
+        Me.gridComb3.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Down
         Me.gridComb3.AllowDrop = True
         GridBaseStyle9.Name = "Standard"
         GridBaseStyle9.StyleInfo.Font.Facename = "Tahoma"
@@ -239,8 +239,8 @@ Partial Class ctrMotoreOrario_Calibrazione
         Me.gridComb3.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.gridComb3.RowCount = 7
         Me.gridComb3.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
-        Me.gridComb3.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeCoveredCells
-        Me.gridComb3.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideFocusBorder
+        Me.gridComb3.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsRangeStylesIntoCode
+        Me.gridComb3.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideAlways
         Me.gridComb3.Size = New System.Drawing.Size(740, 200)
         Me.gridComb3.SmartSizeBox = False
         Me.gridComb3.TabIndex = 94
@@ -251,7 +251,7 @@ Partial Class ctrMotoreOrario_Calibrazione
         '
         'gridDiagnosi
         '
-        Me.gridDiagnosi.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.EnterDown
+        Me.gridDiagnosi.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Down
         Me.gridDiagnosi.AllowDrop = True
         GridBaseStyle13.Name = "Standard"
         GridBaseStyle13.StyleInfo.Font.Facename = "Tahoma"
@@ -286,8 +286,8 @@ Partial Class ctrMotoreOrario_Calibrazione
         Me.gridDiagnosi.OptimizeInsertRemoveCells = True
         Me.gridDiagnosi.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.gridDiagnosi.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
-        Me.gridDiagnosi.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeCoveredCells
-        Me.gridDiagnosi.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideFocusBorder
+        Me.gridDiagnosi.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsRangeStylesIntoCode
+        Me.gridDiagnosi.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.HideAlways
         Me.gridDiagnosi.Size = New System.Drawing.Size(740, 1200)
         Me.gridDiagnosi.SmartSizeBox = False
         Me.gridDiagnosi.TabIndex = 91

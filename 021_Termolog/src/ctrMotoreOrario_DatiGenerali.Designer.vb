@@ -202,9 +202,9 @@ Partial Class ctrMotoreOrario_DatiGenerali
         Me.txtf_int_c.BackColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.txtf_int_c, "txtf_int_c")
         Me.txtf_int_c.Name = "txtf_int_c"
-        Me.txtf_int_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Euro
+        Me.txtf_int_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtf_int_c.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtf_int_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.All
+        Me.txtf_int_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Tutti
         Me.txtf_int_c.ValoreMaxValidazione = 0R
         Me.txtf_int_c.ValoreMinValidazione = 0R
         '
@@ -213,9 +213,9 @@ Partial Class ctrMotoreOrario_DatiGenerali
         Me.txtf_C_c.BackColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.txtf_C_c, "txtf_C_c")
         Me.txtf_C_c.Name = "txtf_C_c"
-        Me.txtf_C_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Euro
+        Me.txtf_C_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtf_C_c.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtf_C_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.All
+        Me.txtf_C_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Tutti
         Me.txtf_C_c.ValoreMaxValidazione = 0R
         Me.txtf_C_c.ValoreMinValidazione = 0R
         '
@@ -224,9 +224,9 @@ Partial Class ctrMotoreOrario_DatiGenerali
         Me.txtf_H_c.BackColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.txtf_H_c, "txtf_H_c")
         Me.txtf_H_c.Name = "txtf_H_c"
-        Me.txtf_H_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Euro
+        Me.txtf_H_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtf_H_c.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtf_H_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.All
+        Me.txtf_H_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Tutti
         Me.txtf_H_c.ValoreMaxValidazione = 0R
         Me.txtf_H_c.ValoreMinValidazione = 0R
         '
@@ -235,9 +235,9 @@ Partial Class ctrMotoreOrario_DatiGenerali
         Me.txtf_sol_c.BackColor = System.Drawing.SystemColors.Window
         resources.ApplyResources(Me.txtf_sol_c, "txtf_sol_c")
         Me.txtf_sol_c.Name = "txtf_sol_c"
-        Me.txtf_sol_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Euro
+        Me.txtf_sol_c.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Normale
         Me.txtf_sol_c.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.NessunArrotondamento
-        Me.txtf_sol_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.All
+        Me.txtf_sol_c.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Tutti
         Me.txtf_sol_c.ValoreMaxValidazione = 0R
         Me.txtf_sol_c.ValoreMinValidazione = 0R
         '

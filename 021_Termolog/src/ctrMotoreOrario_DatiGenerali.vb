@@ -27,7 +27,7 @@ Public Class ctrMotoreOrario_DatiGenerali
   <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
   Public Property MotoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016
 
-  Public Property CosaCalcolo As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Standard
+  Public Property CosaCalcolo As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio
 
   <System.ComponentModel.Browsable(True)>
   <System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
@@ -175,7 +175,7 @@ Public Class ctrMotoreOrario_DatiGenerali
     ' when MotoreOrario is Nothing.
     cmbNorma.SelectedIndex = IIf(Archivi.ClGlobal.prog.appendiceNaevlarix, 1, 0)
     ' The load fractions are shown only for the Standard calculation.
-    PanelFrazioni.Visible = (Me.CosaCalcolo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Standard)
+    PanelFrazioni.Visible = (Me.CosaCalcolo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio)
 
     dataListener.AttivaListener()
   End Sub

@@ -48,7 +48,7 @@ Public Class ctrMotoreOrario_DatiStruttura
             txtU.Text = Format(.U, Strumenti.Formattazione.FormatU)
             txtUw.Text = Format(.Uw, Strumenti.Formattazione.FormatU)
             txtVerso.Text = .verso
-            SetIsFinestra(.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FRONTENAZ)
+            SetIsFinestra(.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA)
         End With
     End Sub
 

@@ -86,7 +86,7 @@ Public Class ctrMotoreOrario_StatP
         For v As Integer = 0 To MotoreOrario.Statistiche.Count - 1
 
             ' Any tipo other than Riscaldamento is written into the cooling block.
-            If MotoreOrario.Statistiche(v).tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Riscaldamento Then
+            If MotoreOrario.Statistiche(v).tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.heating Then
                 colRiscaldamento += 1
                 Riga_Statistiche(MotoreOrario.Statistiche(v), colRiscaldamento, isRigaGrigia)
                 ' Each block alternates its own shading, so both blocks start grey whatever the
@@ -248,7 +248,7 @@ Public Class ctrMotoreOrario_StatP
             ' labels only when that type has an entry for every listed month, in the same order.
             If labelMesi.Contains(labelMese) = False Then labelMesi.Add(labelMese)
 
-            If MotoreOrario.Statistiche(m).tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Riscaldamento Then
+            If MotoreOrario.Statistiche(m).tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.heating Then
                 'riscaldamento
                 valori(chart_Riscaldamento_H_Griglia).Add(MotoreOrario.Statistiche(m).Hour_25)
                 valori(chart_Riscaldamento_Hmin25max50).Add(MotoreOrario.Statistiche(m).Hour_50)
@@ -263,7 +263,7 @@ Public Class ctrMotoreOrario_StatP
                 somma_riscaldamento_Hmin25(chart_Riscaldamento_Hmin50max75) += MotoreOrario.Statistiche(m).Hour_75
                 somma_riscaldamento_Hmin25(chart_Riscaldamento_Hmin75) += MotoreOrario.Statistiche(m).Hour_100
             End If
-            If MotoreOrario.Statistiche(m).tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.Raffrescamento Then
+            If MotoreOrario.Statistiche(m).tipo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Stat.E_TIPO_STAT.cooling Then
                 'raffrescamento
                 valori(chart_Raffrescamento_H_Griglia).Add(MotoreOrario.Statistiche(m).Hour_25)
                 valori(chart_Raffrescamento_Hmin25max50).Add(MotoreOrario.Statistiche(m).Hour_50)

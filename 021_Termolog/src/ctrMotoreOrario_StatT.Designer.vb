@@ -141,7 +141,7 @@ Partial Class ctrMotoreOrario_StatT
         Me.GridUnderOverH.Properties.RowHeaders = False
         Me.GridUnderOverH.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.GridUnderOverH.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 25)})
-        Me.GridUnderOverH.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsAttributes
+        Me.GridUnderOverH.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeIntoCode
         Me.GridUnderOverH.ShowRowHeaders = False
         Me.GridUnderOverH.Size = New System.Drawing.Size(664, 244)
         Me.GridUnderOverH.SmartSizeBox = False
@@ -179,7 +179,7 @@ Partial Class ctrMotoreOrario_StatT
         Me.GridTitoloUnderOverH.Properties.RowHeaders = False
         Me.GridTitoloUnderOverH.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.GridTitoloUnderOverH.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 25)})
-        Me.GridTitoloUnderOverH.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsAttributes
+        Me.GridTitoloUnderOverH.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeIntoCode
         Me.GridTitoloUnderOverH.ShowRowHeaders = False
         Me.GridTitoloUnderOverH.Size = New System.Drawing.Size(629, 29)
         Me.GridTitoloUnderOverH.SmartSizeBox = False
@@ -241,7 +241,7 @@ Partial Class ctrMotoreOrario_StatT
         Me.GridUnderOverHOccupancy.Properties.RowHeaders = False
         Me.GridUnderOverHOccupancy.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.GridUnderOverHOccupancy.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 25)})
-        Me.GridUnderOverHOccupancy.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsAttributes
+        Me.GridUnderOverHOccupancy.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeIntoCode
         Me.GridUnderOverHOccupancy.ShowRowHeaders = False
         Me.GridUnderOverHOccupancy.Size = New System.Drawing.Size(664, 244)
         Me.GridUnderOverHOccupancy.SmartSizeBox = False
@@ -279,7 +279,7 @@ Partial Class ctrMotoreOrario_StatT
         Me.GridTitoloUnderOverHOccupancy.Properties.RowHeaders = False
         Me.GridTitoloUnderOverHOccupancy.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.GridTitoloUnderOverHOccupancy.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 25)})
-        Me.GridTitoloUnderOverHOccupancy.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsAttributes
+        Me.GridTitoloUnderOverHOccupancy.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeIntoCode
         Me.GridTitoloUnderOverHOccupancy.ShowRowHeaders = False
         Me.GridTitoloUnderOverHOccupancy.Size = New System.Drawing.Size(629, 29)
         Me.GridTitoloUnderOverHOccupancy.SmartSizeBox = False
@@ -330,7 +330,7 @@ Partial Class ctrMotoreOrario_StatT
         Me.gridTemp.Properties.RowHeaders = False
         Me.gridTemp.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.gridTemp.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 25)})
-        Me.gridTemp.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsAttributes
+        Me.gridTemp.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeIntoCode
         Me.gridTemp.ShowRowHeaders = False
         Me.gridTemp.Size = New System.Drawing.Size(629, 288)
         Me.gridTemp.SmartSizeBox = False
@@ -380,7 +380,7 @@ Partial Class ctrMotoreOrario_StatT
         Me.GridTempTitolo.Properties.RowHeaders = False
         Me.GridTempTitolo.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.GridTempTitolo.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 25)})
-        Me.GridTempTitolo.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeAsAttributes
+        Me.GridTempTitolo.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeIntoCode
         Me.GridTempTitolo.ShowRowHeaders = False
         Me.GridTempTitolo.Size = New System.Drawing.Size(629, 29)
         Me.GridTempTitolo.SmartSizeBox = False

@@ -744,12 +744,12 @@ Public Class ctrMotoreOrario_StatT
             End If
 
             Select Case T.tipo
-                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.rm
+                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.radiante
                     ' Tuples are always built in the order (Min, Max, Avg).
                     dati(linea_Rad).Add(New Tuple(Of Double, Double, Double)(T.Min, T.Max, T.Avg))
-                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.θa
+                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.aria
                     dati(linea_Aria).Add(New Tuple(Of Double, Double, Double)(T.Min, T.Max, T.Avg))
-                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.θop
+                Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatTemperatura.E_TIPO_TEMP.operante
                     dati(linea_Operante).Add(New Tuple(Of Double, Double, Double)(T.Min, T.Max, T.Avg))
             End Select
             T = Nothing

@@ -200,22 +200,22 @@ Partial Public Class ctrPompaDiCalore
     Private Sub initPanelRaff()
         On Error Resume Next
         Select Case TipoFunz
-            Case clPompaDiCalore.E_FonteEnergia_Fluido.Aria
+            Case clPompaDiCalore.E_FonteEnergia_Fluido.Aria_Aria
                 PanelD1.Visible = True
                 PanelD2.Visible = False
                 PanelD3.Visible = False
                 PanelD4.Visible = False
-            Case clPompaDiCalore.E_FonteEnergia_Fluido.Acqua
+            Case clPompaDiCalore.E_FonteEnergia_Fluido.Acqua_Acqua
                 PanelD1.Visible = False
                 PanelD2.Visible = True
                 PanelD3.Visible = False
                 PanelD4.Visible = False
-            Case clPompaDiCalore.E_FonteEnergia_Fluido.Geotermico
+            Case clPompaDiCalore.E_FonteEnergia_Fluido.Terreno_Acqua
                 PanelD1.Visible = False
                 PanelD2.Visible = False
                 PanelD3.Visible = True
                 PanelD4.Visible = False
-            Case clPompaDiCalore.E_FonteEnergia_Fluido.Suolo
+            Case clPompaDiCalore.E_FonteEnergia_Fluido.Terreno_Aria
                 PanelD1.Visible = False
                 PanelD2.Visible = False
                 PanelD3.Visible = False

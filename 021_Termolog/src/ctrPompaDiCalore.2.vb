@@ -49,10 +49,10 @@ Partial Public Class ctrPompaDiCalore
             ' Only Aria, Pozzo and Terreno give NoARIAACQUA. Every other value, including one that
             ' no item text matched, falls through to ARIAACQUA.
             Select Case TipoFunz
-                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Aria, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Pozzo, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Terreno
-                    Return TERMOLOG.Archivi.clPompaDiCalore.E_FluidoPompa.NoARIAACQUA
+                Case TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Aria_Aria, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Acqua_Acqua, TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Terreno_Acqua
+                    Return TERMOLOG.Archivi.clPompaDiCalore.E_FluidoPompa.x_aria
                 Case Else
-                    Return TERMOLOG.Archivi.clPompaDiCalore.E_FluidoPompa.ARIAACQUA
+                    Return TERMOLOG.Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua
             End Select
         End Get
     End Property

@@ -241,20 +241,20 @@ Partial Public Class ctrPompaDiCalore
         '-------------------------------------------------------------------------------------
 
         cmbFunzionamentoPompa.Items.Clear()
-        Globale.FillComboWithEnum(cmbFunzionamentoPompa, clPompaDiCalore.E_TipoFunzionamento.MonoBivalente)
+        Globale.FillComboWithEnum(cmbFunzionamentoPompa, clPompaDiCalore.E_TipoFunzionamento.OnOff)
         cmbFunzionamentoPompa.SelectedIndex = 0
 
         cmbTipoMacchina.Items.Clear()
-        Globale.FillComboWithEnum(cmbTipoMacchina, clPompaDiCalore.E_TipoMacchinaAssorbimento.Ordinaria)
+        Globale.FillComboWithEnum(cmbTipoMacchina, clPompaDiCalore.E_TipoMacchinaAssorbimento.Utente)
         ' Index 1 selects the second enum entry, so this default shifts if the enum order
         ' changes.
         cmbTipoMacchina.SelectedIndex = 1
 
         cmbTipoTerreno.Items.Clear()
-        Globale.FillComboWithEnum(cmbTipoTerreno, clProgetto.E_TIPO_TERRENO.Asciutto)
+        Globale.FillComboWithEnum(cmbTipoTerreno, clProgetto.E_TIPO_TERRENO.Non_Specificato)
         ' Removal matches the description text, so this entry is removed only if the combo
         ' items are exactly those descriptions.
-        cmbTipoTerreno.Items.Remove(Globale.GetEnumDescription(clProgetto.E_TIPO_TERRENO.Asciutto))
+        cmbTipoTerreno.Items.Remove(Globale.GetEnumDescription(clProgetto.E_TIPO_TERRENO.Non_Specificato))
         ' Index 20 assumes at least 21 items remain after the removal. With fewer, setting it
         ' throws ArgumentOutOfRangeException. The chosen soil type depends on the enum order.
         cmbTipoTerreno.SelectedIndex = 20

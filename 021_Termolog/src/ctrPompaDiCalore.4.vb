@@ -26,20 +26,20 @@ Partial Public Class ctrPompaDiCalore
         If Not IsNothing(istanzaGeneratoreRev) Then
             ' With a reversible instance, the third argument is true only when the generator
             ' serves both W and H, and the fourth only when its service is ACS.
-            CambiaModo(True, True, CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Serve_W AndAlso CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Serve_H, CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS)
+            CambiaModo(True, True, CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Serve_W AndAlso CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Serve_H, CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
             btnCircuitoAusiliarioGeneratore_GeneratoreAccumuloRev.Visible = True
             lblAUxRev.Visible = True
         Else
 
             ' Services other than these four have no case, so CambiaModo is not called for them.
             Select Case CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     CambiaModo(True, False, False, False)
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     CambiaModo(True, False, False, True)
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.INTEGRATO_RAFF__CLIMA_INVERNO
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     CambiaModo(True, False, True, False)
-                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RICUPERO_RAFF
+                Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     CambiaModo(False, True, False, False)
             End Select
             btnCircuitoAusiliarioGeneratore_GeneratoreAccumuloRev.Visible = False
@@ -59,11 +59,11 @@ Partial Public Class ctrPompaDiCalore
         ' the two below leave this list empty.
         cmbFunzionamentoPompa_RAFF.Items.Clear()
 
-        If (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_Di_CALORE_IBRIDO_RAFF) Then
+        If (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA) Then
             cmbFunzionamentoPompa_RAFF.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.RAFF_Funzionamento_DaEnumAString(clPompaDiCalore.E_RAFF_Funzionamento.ARIA_NATURALE))
             cmbFunzionamentoPompa_RAFF.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.RAFF_Funzionamento_DaEnumAString(clPompaDiCalore.E_RAFF_Funzionamento.RECUPERO_ARIA_ESTERNA))
 
-        ElseIf (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_Di_CALORE_SOLO_RAFF) Then
+        ElseIf (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) Then
             cmbFunzionamentoPompa_RAFF.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.RAFF_Funzionamento_DaEnumAString(clPompaDiCalore.E_RAFF_Funzionamento.ACQUA_GLICOLATA))
             cmbFunzionamentoPompa_RAFF.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.RAFF_Funzionamento_DaEnumAString(clPompaDiCalore.E_RAFF_Funzionamento.ACQUA_DI_FALDA))
         End If
@@ -71,7 +71,7 @@ Partial Public Class ctrPompaDiCalore
         CaricaTipologia()
 
         ' This is set before ScriviCOPoGUE and the fuel list are loaded.
-        Serve_solo_W = CType(_istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+        Serve_solo_W = CType(_istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
         ScriviCOPoGUE()
 
@@ -122,27 +122,27 @@ Partial Public Class ctrPompaDiCalore
 
         Select Case CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio
 
-            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RICUPERO_RAFF
+            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                 tipSorgenteFredda.SetMsgTip(Strumenti.Programma.File_Tooltip(), "000092_Generatori_PDCsorgentefreddaRaff", Strumenti.Programma.Folder_ImmaginiHelp())
 
                 ' In RICUPERO_RAFF, a SOLO_RAFF heat pump is offered glycol water only.
-                If CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_Di_CALORE_SOLO_RAFF Then
-                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Glicolata))
+                If CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Terreno_Acqua))
                 Else
-                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ARIA))
-                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Glicolata))
-                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Di_FALDA))
-                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Acquedotto_o_di_PozzoSuperficiale))
+                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Aria_Aria))
+                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Terreno_Acqua))
+                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Acqua_Acqua))
+                    cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Acqua_Aria))
                 End If
 
-            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
+            Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                 tipSorgenteFredda.SetMsgTip(Strumenti.Programma.File_Tooltip(), "000087_Generatori_PDCsorgentefredda", Strumenti.Programma.Folder_ImmaginiHelp())
-                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ARIA))
-                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Glicolata))
-                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Di_FALDA))
-                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.ACQUA_Acquedotto_o_di_PozzoSuperficiale))
+                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Aria_Aria))
+                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Terreno_Acqua))
+                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Acqua_Acqua))
+                cmbTipologia.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Fluido_Da_Enum_a_String(TERMOLOG.Archivi.clPompaDiCalore.E_FonteEnergia_Fluido.Acqua_Aria))
 
                 ' The two solar-thermal fluids are offered only when there is no reversible
                 ' instance.
@@ -171,27 +171,27 @@ Partial Public Class ctrPompaDiCalore
 
         Select Case TipoFunz
 
-            Case E_FonteEnergia_Fluido.ARIA, E_FonteEnergia_Fluido.ARIA_Espulsa
-                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.ACQUA_Acquedotto_Pozzo_Sup))             ' Acqua_Acquedotto_o_Pozzo
-                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.ACQUA_Di_FALDA))             ' Acqua_Di_Falda
+            Case E_FonteEnergia_Fluido.Aria_Aria, E_FonteEnergia_Fluido.Aria_Aria
+                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago))             ' Acqua_Acquedotto_o_Pozzo
+                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago))             ' Acqua_Di_Falda
                 cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.ARIA))             ' Aria esterna
 
 
-            Case E_FonteEnergia_Fluido.ACQUA_Glicolata, E_FonteEnergia_Fluido.ACQUA_Geotermica
+            Case E_FonteEnergia_Fluido.Terreno_Acqua, E_FonteEnergia_Fluido.Terreno_Aria
 
-                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.Acqua_Superficiale))            ' acqua superficiale
+                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago))            ' acqua superficiale
                 ' Earth is offered only with no reversible instance and a service other than
                 ' RICUPERO_RAFF.
-                If IsNothing(istanzaGeneratoreRev) AndAlso (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RICUPERO_RAFF) Then
-                    cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.Terra))                       'terra
+                If IsNothing(istanzaGeneratoreRev) AndAlso (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C) Then
+                    cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.TerrenoNonPerturbato))                       'terra
                 End If
-                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.SMS)) 'SMS
+                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.TerrenoPerturbato)) 'SMS
 
 
-            Case E_FonteEnergia_Fluido.ACQUA_Di_FALDA, E_FonteEnergia_Fluido.ACQUA_Acquedotto_o_di_PozzoSuperficiale
+            Case E_FonteEnergia_Fluido.Acqua_Acqua, E_FonteEnergia_Fluido.Acqua_Aria
 
-                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.Fluido_4_amaCLIMA))                              ' fluido 4 (FLUIDO Raffreddamento:)
-                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.Fluido_1_amaCLIMA))
+                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.AcquaRisulta))                              ' fluido 4 (FLUIDO Raffreddamento:)
+                cmbSorgenteFredda.Items.Add(TERMOLOG.Archivi.clPompaDiCalore.FonteEnergia_Da_Enum_a_String(clPompaDiCalore.E_FonteEnergia.AcquaRisulta))
         End Select
 
 
@@ -200,7 +200,7 @@ Partial Public Class ctrPompaDiCalore
         cmbSorgenteFredda.SelectedIndex = 0
 
         Select Case CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 ' For ACS the cold side is described as the external environment rather than a
                 ' cold source.
                 lblSorgenteFredda.Text = My.Resources.Ambiente_esterno
@@ -213,12 +213,12 @@ Partial Public Class ctrPompaDiCalore
         On Error Resume Next
         ' Only absorption generators can have methane. For them, the endothermic check switches
         ' the fuel to electricity. Every other category always gets electricity.
-        If (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ASSORBIMENTO) Then
+        If (CType(istanzaGeneratore, TERMOLOG.Archivi.clGeneratoreBase_XML).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then
             If chkEndotermico.Checked Then
                 clCombustibile.CaricaCombustibiliNellaCombo(Me.cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.ENERGIA_ELETTRICA)
                 cmbTipoCombustibile.Text() = "Energia elettrica"
             Else
-                clCombustibile.CaricaCombustibiliNellaCombo(Me.cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.GAS_METANO)
+                clCombustibile.CaricaCombustibiliNellaCombo(Me.cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COMBUSTIBILE_FOSSILE)
                 cmbTipoCombustibile.Text() = "Metano"
             End If
         Else

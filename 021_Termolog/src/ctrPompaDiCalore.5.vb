@@ -38,13 +38,13 @@ Partial Public Class ctrPompaDiCalore
         ' With storage, or with a fluid other than water, the stored hot-sink type is ignored and
         ' index 0 is forced. A stored value outside the two listed cases leaves the index
         ' unchanged.
-        If istanzaGeneratore.boolHoAccumulo_2013 OrElse istanzaGeneratore.FluidoPompa <> clPompaDiCalore.E_FluidoPompa.Acqua Then
+        If istanzaGeneratore.boolHoAccumulo_2013 OrElse istanzaGeneratore.FluidoPompa <> clPompaDiCalore.E_FluidoPompa.x_acqua Then
             Me.cmbTipoPozzoCaldo.SelectedIndex = 0
         Else
             Select Case istanzaGeneratore.TipoPozzoCaldo_RISC
-                Case clPompaDiCalore.e_Tipo_PozzoCaldo.Aperto
+                Case clPompaDiCalore.e_Tipo_PozzoCaldo.Con_Accumulo
                     Me.cmbTipoPozzoCaldo.SelectedIndex = 0
-                Case clPompaDiCalore.e_Tipo_PozzoCaldo.aPressione
+                Case clPompaDiCalore.e_Tipo_PozzoCaldo.Senza_Accumulo
                     Me.cmbTipoPozzoCaldo.SelectedIndex = 1
             End Select
         End If
@@ -101,7 +101,7 @@ Partial Public Class ctrPompaDiCalore
 
         TabControlCorrezione_Tabs()
         TabControlEfficienzaPotenze_Tabs()
-        If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.a_Compressione Then
+        If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione Then
             ' Exactly one of the three radio buttons ends up checked. When the EN 14825
             ' calculation is on, both declared options are false whatever CcDichiarato holds.
             Me.RadioButtonCcDichiarato.Checked = istanzaGeneratore.CcDichiarato AndAlso Not istanzaGeneratore.CalcoloClimaUNI14825
@@ -112,7 +112,7 @@ Partial Public Class ctrPompaDiCalore
             If Not chkCcLock.Locked Then
                 ' The single txtCc box holds Cc for water and Cd for any other fluid.
                 ' CreaTabella_Cc reads it back with the same rule.
-                If istanzaGeneratore.FluidoPompa = clPompaDiCalore.E_FluidoPompa.Acqua Then
+                If istanzaGeneratore.FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua Then
                     Me.txtCc.Value = istanzaGeneratore.Cc
                 Else
                     Me.txtCc.Value = istanzaGeneratore.Cd
@@ -274,8 +274,8 @@ Partial Public Class ctrPompaDiCalore
 
         ' Exactly one of the two panels is visible: EER for compression pumps, GUE for every other
         ' category.
-        PanelGUE.Visible = istanzaGeneratore.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_a_compressione
-        PanelEER.Visible = istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_a_compressione
+        PanelGUE.Visible = istanzaGeneratore.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+        PanelEER.Visible = istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
         CtrChartEER.SvuotaGrafico()
         Me.Grafico()
@@ -304,11 +304,11 @@ Partial Public Class ctrPompaDiCalore
             Exit Sub
         End If
 
-        If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.a_Compressione Then
+        If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione Then
             Me.CreaTabella_Cc()
         End If
 
-        If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.a_Assorbimento Then
+        If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.Assorbimento Then
             Me.CreaTabella_Cd()
         End If
 
@@ -321,7 +321,7 @@ Partial Public Class ctrPompaDiCalore
     Private Sub CreaTabella_Cc()
         ' On Error Resume Next
 
-        Dim LaPompaTmp As New clPompaDiCalore("", "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_a_compressione, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+        Dim LaPompaTmp As New clPompaDiCalore("", "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
 
         LaPompaTmp.TipoFunzionamento = Me.cmbFunzionamentoPompa.SelectedIndex
 
@@ -331,7 +331,7 @@ Partial Public Class ctrPompaDiCalore
         ' feeds Cc or Cd.
         LaPompaTmp.FluidoPompa = Fluido
 
-        If LaPompaTmp.FluidoPompa = clPompaDiCalore.E_FluidoPompa.Acqua Then
+        If LaPompaTmp.FluidoPompa = clPompaDiCalore.E_FluidoPompa.x_acqua Then
             LaPompaTmp.Cc = Me.txtCc.Value
         Else
             LaPompaTmp.Cd = Me.txtCc.Value
@@ -345,7 +345,7 @@ Partial Public Class ctrPompaDiCalore
     Private Sub CreaTabella_Cd()
         ' On Error Resume Next
 
-        Dim LaPompaTmp As New clPompaDiCalore("", "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_a_assorbimento, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+        Dim LaPompaTmp As New clPompaDiCalore("", "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
 
         LaPompaTmp.TipoFunzionamento = Me.cmbFunzionamentoPompa.SelectedIndex
 
@@ -360,7 +360,7 @@ Partial Public Class ctrPompaDiCalore
     ''' </summary>
     Private Sub MostraCc(ByVal LaPompa As clPompaDiCalore)
         ' On Error Resume Next
-        If (istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.a_Assorbimento) Then Return
+        If (istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.Assorbimento) Then Return
 
         initGrid(Me.gridCc)
 
@@ -374,7 +374,7 @@ Partial Public Class ctrPompaDiCalore
 
     Private Sub MostraCd(ByVal LaPompa As clPompaDiCalore)
         ' On Error Resume Next
-        If (istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.a_Compressione) Then Return
+        If (istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione) Then Return
 
         initGrid(Me.gridCd)
 

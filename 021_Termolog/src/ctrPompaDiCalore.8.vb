@@ -26,7 +26,7 @@ Partial Public Class ctrPompaDiCalore
 		' default below is rewritten even over a value already typed.
 		Dim Ccd As Double = IIf(forzaDefault, 0, txtCc.Value)
 
-		If Fluido = TERMOLOG.Archivi.clPompaDiCalore.E_FluidoPompa.ACQUA Then
+		If Fluido = TERMOLOG.Archivi.clPompaDiCalore.E_FluidoPompa.x_acqua Then
 			lblCc.Text = "Cc"
 			' For water the field is Cc and an empty or zero value becomes 0.9. For any other
 			' fluid it is Cd and becomes 0.25.
@@ -44,7 +44,7 @@ Partial Public Class ctrPompaDiCalore
 
 		LabelCorrezione.Text = My.Resources.Correzione_a_carico_ridotto
 
-		If istanzaGeneratore.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.VA_GAS Then
+		If istanzaGeneratore.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Assorbimento Then
 
 			TabPageCOPGUE.Text = My.Resources.Efficienza_G_U_E
 			LabelCorrezione.Text &= My.Resources._del_GUE_in_funzione_del_fatto
@@ -67,7 +67,7 @@ Partial Public Class ctrPompaDiCalore
 
 		End If
 
-		LabelCorrezione.Visible = Not (istanzaGeneratore.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.STRUMENTI)
+		LabelCorrezione.Visible = Not (istanzaGeneratore.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
 
 	End Sub
 
@@ -102,13 +102,13 @@ Partial Public Class ctrPompaDiCalore
 		Me.PanelCC_Endo.Visible = False
 
 		' PanelAEF is set on its own and does not depend on the three panels below.
-		Me.PanelAEF.Visible = pProgettoCorrente.IsLombardia AndAlso Not istanzaGeneratore.Serve_C AndAlso istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ACS
+		Me.PanelAEF.Visible = pProgettoCorrente.IsLombardia AndAlso Not istanzaGeneratore.Serve_C AndAlso istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
-		If Not (istanzaGeneratore.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.STRUMENTI) Then
+		If Not (istanzaGeneratore.Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C) Then
 
 			If chkEndotermico.Checked Then
 				Me.PanelCC_Endo.Visible = True
-			ElseIf istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ACS Then
+			ElseIf istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
 				Me.PanelCC_Cd.Visible = True
 			Else
 				Me.PanelCC.Visible = True
@@ -135,7 +135,7 @@ Partial Public Class ctrPompaDiCalore
 		On Error Resume Next
 
 		Dim corr As String = ""
-		If istanzaGeneratore.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.VA_GAS Then
+		If istanzaGeneratore.TipoPompa = TERMOLOG.Archivi.clPompaDiCalore.E_TipoPompa.Assorbimento Then
 			corr = "GUE"
 		ElseIf chkEndotermico.Checked Then
 			corr = "GUE"
@@ -160,7 +160,7 @@ Partial Public Class ctrPompaDiCalore
 
 		'sezione standard
 		If istanzaGeneratore.Serve_W Then
-			If Fluido = clPompaDiCalore.E_FluidoPompa.ARIA Then
+			If Fluido = clPompaDiCalore.E_FluidoPompa.x_aria Then
 				MsgBox("Un generatore per ACS non può usare l'aria come fluido", vbInformation, "TERMOLOG")
 				cmbTipologia.Focus()
 				Exit Function
@@ -201,9 +201,9 @@ Partial Public Class ctrPompaDiCalore
 			End If
 		End If
 
-		If istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.STRUMENTI Then
+		If istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
 			'raffrescamento
-			If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ACS Then
+			If istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
 				If CDbl(txtGUERaff.TextBox.Value) <= 0 Then
 					MsgBox(My.Resources.Il_valore_dell_indice_GUE_non_, vbInformation, "TERMOLOG")
 					txtGUERaff.Focus()
@@ -247,7 +247,7 @@ Partial Public Class ctrPompaDiCalore
 			End If
 		End If
 
-		If Not (istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.STRUMENTI) Then
+		If Not (istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C) Then
 			' The cut-off minimum may equal TMin but must not be below it.
 			If CDbl(txtTCutOffmin.Value) < CDbl(txtTMin.Value) Then
 				MsgBox(My.Resources.Il_valore_della_T_minima_di_cu, vbInformation, "TERMOLOG")
@@ -319,7 +319,7 @@ Partial Public Class ctrPompaDiCalore
 
 			'fatto caricamento nelle griglie
 			'controlli validita' solo Cc/Cd o solo Cc
-			If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.VA_GAS Then
+			If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.Assorbimento Then
 				If PanelCC_Cd.Visible Then
 					If Not ControllaGridCcCd(gridCd) Then ErroreGriglie = True
 				End If

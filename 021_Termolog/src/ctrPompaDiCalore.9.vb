@@ -17,19 +17,19 @@ Partial Public Class ctrPompaDiCalore
         If Not istanzaGeneratore Is Nothing Then
             PictureBoxPDF.Visible = istanzaGeneratore.Serve_C
             PanelFunzionamento.Visible = istanzaGeneratore.Serve_H
-            PanelTGen.Visible = pProgettoCorrente.IsLombardia AndAlso Not istanzaGeneratore.Serve_C AndAlso istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.gASSORBIMENTO_IN_FUOCO_DIRETTO
+            PanelTGen.Visible = pProgettoCorrente.IsLombardia AndAlso Not istanzaGeneratore.Serve_C AndAlso istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
             ' Engine-driven options are hidden for a heat-recovery service even when the category
             ' is endothermic.
-            Me.PanelEndotermico.Visible = (Me.istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.gEndoTermico) AndAlso Not istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Recuperatore_calore
+            Me.PanelEndotermico.Visible = (Me.istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) AndAlso Not istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
-            PanelTOL_CutOff.Visible = Not istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Recuperatore_calore
-            cmbTipoPozzoCaldo.Visible = Not istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Recuperatore_calore
+            PanelTOL_CutOff.Visible = Not istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+            cmbTipoPozzoCaldo.Visible = Not istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
             VisiblitaCaricoMinimoModulazione()
 
         End If
         ' Circuits to storage apply only to water-output pumps with hot sink index 0, which is
         ' "Con accumulo" in the list built for water.
-        Dim vis As Boolean = Fluido = clPompaDiCalore.E_FluidoPompa.Acqua AndAlso TipoPozzoCaldo = 0
+        Dim vis As Boolean = Fluido = clPompaDiCalore.E_FluidoPompa.x_acqua AndAlso TipoPozzoCaldo = 0
 
         Dim utazispcheck As Boolean = False
         If Not pProgettoCorrente Is Nothing Then
@@ -194,15 +194,15 @@ Partial Public Class ctrPompaDiCalore
 
     Private Sub VisibilitaTerreno()
         On Error Resume Next
-        Dim isRecupero As Boolean = istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Recuperatore_calore
+        Dim isRecupero As Boolean = istanzaGeneratore.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
         Select Case Sorgente
             ' For these sources no ground or cold-source temperature input applies, so all three
             ' panels are hidden.
-            Case clPompaDiCalore.E_FonteEnergia.TerreniCuScambioTerra, clPompaDiCalore.E_FonteEnergia.EsternaDaTemp, clPompaDiCalore.E_FonteEnergia.EsternaDaDatiCentralina
+            Case clPompaDiCalore.E_FonteEnergia.TerrenoPerturbato, clPompaDiCalore.E_FonteEnergia.AriaEsterna, clPompaDiCalore.E_FonteEnergia.AriaEsterna
                 PanelTerrenoScelta.Visible = False
                 PanelTemperatureSorgenteFredda.Visible = False
                 PanelTerreno.Visible = False
-            Case clPompaDiCalore.E_FonteEnergia.ExtTipo1, clPompaDiCalore.E_FonteEnergia.ExtTipo2, clPompaDiCalore.E_FonteEnergia.ExtTipo3
+            Case clPompaDiCalore.E_FonteEnergia.AriaInternaDipClima, clPompaDiCalore.E_FonteEnergia.AriaInternaIndipClima, clPompaDiCalore.E_FonteEnergia.AcquaRisulta
                 PanelTerrenoScelta.Visible = False
                 PanelTemperatureSorgenteFredda.Visible = Not isRecupero
                 PanelTerreno.Visible = False
@@ -260,12 +260,12 @@ Partial Public Class ctrPompaDiCalore
         ' The hot-sink list is rebuilt for each fluid and index 0 is selected. For water this is
         ' "Con accumulo", which Controlli_Visibili relies on.
         Select Case Fluido
-            Case clPompaDiCalore.E_FluidoPompa.Acqua
+            Case clPompaDiCalore.E_FluidoPompa.x_acqua
                 cmbTipoPozzoCaldo.Items.Clear()
                 cmbTipoPozzoCaldo.Items.Add("Con accumulo")
                 cmbTipoPozzoCaldo.Items.Add("Senza accumulo")
                 cmbTipoPozzoCaldo.SelectedIndex = 0
-            Case clPompaDiCalore.E_FluidoPompa.Aria
+            Case clPompaDiCalore.E_FluidoPompa.x_aria
                 cmbTipoPozzoCaldo.Items.Clear()
                 cmbTipoPozzoCaldo.Items.Add("Condensatore ad espansione diretta")
                 cmbTipoPozzoCaldo.SelectedIndex = 0
@@ -348,7 +348,7 @@ Partial Public Class ctrPompaDiCalore
         If Not dataListener.IsSospeso Then
             Dim mess As String = ""
             Select Case istanzaGeneratore.Servizio
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Recuperatore_calore
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     mess = My.Resources.La_modifica_della_tipologia_de
 
                 Case Else
@@ -371,15 +371,15 @@ Partial Public Class ctrPompaDiCalore
         chkCcLock.Enabled = True
 
         Select Case Sorgente
-            Case clPompaDiCalore.E_FonteEnergia.TerreniCuScambioTerra
+            Case clPompaDiCalore.E_FonteEnergia.TerrenoPerturbato
                 'no_lock
-            Case clPompaDiCalore.E_FonteEnergia.EsternaDaTemp
+            Case clPompaDiCalore.E_FonteEnergia.AriaEsterna
                 'no_lock
-            Case clPompaDiCalore.E_FonteEnergia.EsternaDaDatiCentralina
+            Case clPompaDiCalore.E_FonteEnergia.AriaEsterna
             Case Else
                 ' Outside Lombardia a water-water pump always has Cc locked and the user cannot
                 ' unlock it.
-                If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.AcquaAcqua AndAlso Not pProgettoCorrente.IsLombardia Then 'Se è pompa acqua-acqua Cc bloccato, cioè lavora sulle colonne
+                If istanzaGeneratore.TipoPompa = clPompaDiCalore.E_TipoPompa.ACQUA AndAlso Not pProgettoCorrente.IsLombardia Then 'Se è pompa acqua-acqua Cc bloccato, cioè lavora sulle colonne
                     chkCcLock.Locked = True
                     chkCcLock.Enabled = False
                 End If
@@ -434,7 +434,7 @@ Partial Public Class ctrPompaDiCalore
     Private Sub chkEndotermico_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEndotermico.CheckedChanged
         On Error Resume Next
         ' The engine panel needs both the endothermic category and the checkbox.
-        Dim isendo As Boolean = (istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.gEndoTermico And chkEndotermico.Checked)
+        Dim isendo As Boolean = (istanzaGeneratore.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO And chkEndotermico.Checked)
         PanelSiEndotermico.Enabled = isendo
         PanelSiEndotermico.Visible = isendo
 

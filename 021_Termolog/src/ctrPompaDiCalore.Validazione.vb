@@ -36,10 +36,10 @@ Partial Public Class ctrPompaDiCalore
         ' Acs_e_Estiva becomes Nessuno and Sola_Invernale becomes Riscaldamento; any other service
         ' is left as it is.
         Select Case istanzaGeneratore.Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acs_e_Estiva
-                istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Nessuno
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Sola_Invernale
-                istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
+                istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.NC
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
+                istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
         End Select
 
         ' The ground temperature counts as known only when its option is chosen and the project is
@@ -118,11 +118,11 @@ Partial Public Class ctrPompaDiCalore
         ' both units.
         Select Case cmbTipoPozzoCaldo.SelectedIndex
             Case 0
-                istanzaGeneratore.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.PianteHeader
-                If Not IsNothing(istanzaGeneratoreRev) Then istanzaGeneratoreRev.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.PianteHeader
+                istanzaGeneratore.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.Con_Accumulo
+                If Not IsNothing(istanzaGeneratoreRev) Then istanzaGeneratoreRev.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.Con_Accumulo
             Case 1
-                istanzaGeneratore.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.Condensatore
-                If Not IsNothing(istanzaGeneratoreRev) Then istanzaGeneratoreRev.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.Condensatore
+                istanzaGeneratore.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.Senza_Accumulo
+                If Not IsNothing(istanzaGeneratoreRev) Then istanzaGeneratoreRev.TipoPozzoCaldo_RISC = e_Tipo_PozzoCaldo.Senza_Accumulo
         End Select
 
 
@@ -150,13 +150,13 @@ Partial Public Class ctrPompaDiCalore
 
         ' With an inverter, the single txtCc value goes to Cc for a water fluid and to Cd
         ' otherwise.
-        If istanzaGeneratore.TipoPompa = E_TipoPompa.Inverter Then
+        If istanzaGeneratore.TipoPompa = E_TipoPompa.Compressione Then
 
             istanzaGeneratore.CcDichiarato = RadioButtonCcDichiarato.Checked
             istanzaGeneratore.ValutazioneAutomaticaCc = chkCcLock.Locked
             istanzaGeneratore.CalcoloClimaUNI14825 = RadioButtonCalcolo14825.Checked
 
-            If istanzaGeneratore.FluidoPompa = E_FluidoPompa.Acqua Then
+            If istanzaGeneratore.FluidoPompa = E_FluidoPompa.x_acqua Then
                 istanzaGeneratore.Cc = txtCc.Value
             Else
                 istanzaGeneratore.Cd = txtCc.Value
@@ -290,7 +290,7 @@ Partial Public Class ctrPompaDiCalore
         ' main unit.
         If Not IsNothing(istanzaGeneratoreRev) Then
 
-            istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+            istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
             istanzaGeneratoreRev.RAFF_D_1_1 = cmbD_1_1.SelectedIndex
             istanzaGeneratoreRev.RAFF_D_1_2 = chkD_1_2.Checked

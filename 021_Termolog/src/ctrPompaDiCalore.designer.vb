@@ -678,7 +678,7 @@ Partial Class ctrPompaDiCalore
         Me.chkCcLock.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkCcLock.CheckValue = "Y"
         Me.chkCcLock.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.chkCcLock.Modalità = RensaTra.Controlli.LogicalLock.Modalita.LockDinamico
+        Me.chkCcLock.Modalità = RensaTra.Controlli.LogicalLock.Modalita.Lucchetto
         Me.chkCcLock.Name = "chkCcLock"
         Me.chkCcLock.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.chkCcLock.TextVisible = False
@@ -1872,7 +1872,7 @@ Partial Class ctrPompaDiCalore
         Me.chkSemplificatoLock.CheckState = System.Windows.Forms.CheckState.Checked
         Me.chkSemplificatoLock.CheckValue = "Y"
         Me.chkSemplificatoLock.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.chkSemplificatoLock.Modalità = RensaTra.Controlli.LogicalLock.Modalita.LockDinamico
+        Me.chkSemplificatoLock.Modalità = RensaTra.Controlli.LogicalLock.Modalita.Lucchetto
         Me.chkSemplificatoLock.Name = "chkSemplificatoLock"
         Me.chkSemplificatoLock.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.chkSemplificatoLock.TextVisible = False

@@ -53,22 +53,22 @@ Public Class ctrRelazione_Wizard_Selezione
         ' Flags were just cleared, so an unmatched value leaves all four False and the button
         ' images as they were.
         Select Case ClGlobal.prog.Wizard.Classificazione
-            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.appartamento
+            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
                 selezioneAppartamento = True
                 ' Replaying the click handler also writes ClGlobal.prog.Classificazione and the
                 ' lighting flag, so loading this step overwrites both on the project with what the
                 ' wizard last saved.
                 btnAppartamento_Click(btnAppartamento, System.EventArgs.Empty)
 
-            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.Negozio
+            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_5
                 selezioneNegozio = True
                 btnAppartamento_Click(btnNegozio, System.EventArgs.Empty)
 
-            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.ufficio
+            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_2
                 selezioneUfficio = True
                 btnAppartamento_Click(btnUfficio, System.EventArgs.Empty)
 
-            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.Laboratorio
+            Case TERMOLOG.Archivi.clProgetto.E_CLASSIFICAZIONE.E_8
                 selezioneLaboratorio = True
                 btnAppartamento_Click(btnLaboratorio, System.EventArgs.Empty)
 
@@ -87,13 +87,13 @@ Public Class ctrRelazione_Wizard_Selezione
         ' With no flag set, the wizard classification keeps its previous value and the result is
         ' still True.
         If selezioneAppartamento Then
-            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.appartamento
+            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
         ElseIf selezioneNegozio Then
-            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.Negozio
+            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_5
         ElseIf selezioneUfficio Then
-            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.ufficio
+            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_2
         ElseIf selezioneLaboratorio Then
-            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.Laboratorio
+            ClGlobal.prog.Wizard.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_8
         End If
         Return True
     End Function
@@ -173,7 +173,7 @@ Public Class ctrRelazione_Wizard_Selezione
                 btnUfficio.Image = My.Resources.ufficio_off
                 btnLaboratorio.Image = My.Resources.laboratorio_off
 
-                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.appartamento
+                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
                 ' Only the apartment choice sets this flag to True. Every other choice sets it
                 ' back to False, so switching away from apartment clears it.
                 ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 = True
@@ -189,7 +189,7 @@ Public Class ctrRelazione_Wizard_Selezione
                 btnUfficio.Image = My.Resources.ufficio_off
                 btnLaboratorio.Image = My.Resources.laboratorio_off
 
-                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.Negozio
+                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_5
                 ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 = False
 
             Case sender Is btnUfficio
@@ -203,7 +203,7 @@ Public Class ctrRelazione_Wizard_Selezione
                 btnUfficio.Image = My.Resources.ufficio_on1
                 btnLaboratorio.Image = My.Resources.laboratorio_off
 
-                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.ufficio
+                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_2
                 ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 = False
 
             Case sender Is btnLaboratorio
@@ -217,7 +217,7 @@ Public Class ctrRelazione_Wizard_Selezione
                 btnUfficio.Image = My.Resources.ufficio_off
                 btnLaboratorio.Image = My.Resources.laboratorio_on
 
-                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.Laboratorio
+                ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_8
                 ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 = False
         End Select
     End Sub

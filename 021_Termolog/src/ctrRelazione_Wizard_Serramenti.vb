@@ -1088,7 +1088,7 @@ Public Class ctrRelazione_Wizard_Serramenti
     ''' </summary>
     Private Sub CreaAggetto(a As Double, h As Double, b As Double, direzione As String, testo As String)
         Dim agg = New Archivi.Edificio.clAggetto
-        agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AggettoOrizzontale
+        agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
         agg.bool_AggettiSuParete_OstruzioneDatiGeo = False
         agg.AggettoOrizzontale_b = b * 100
         agg.AggettoOrizzontale_a = a * 100
@@ -1105,9 +1105,9 @@ Public Class ctrRelazione_Wizard_Serramenti
         Dim agg = New Archivi.Edificio.clAggetto
 
         If destroSinistro Then
-            agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AggettoOrizzontaleDx
+            agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
         Else
-            agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AggettoOrizzontaleSx
+            agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO
         End If
 
         agg.bool_AggettiSuParete_OstruzioneDatiGeo = False
@@ -1126,7 +1126,7 @@ Public Class ctrRelazione_Wizard_Serramenti
         Dim agg As Archivi.Edificio.clAggetto
 
         agg = New Archivi.Edificio.clAggetto
-        agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.Ostruzione
+        agg.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
         agg.bool_AggettiSuParete_OstruzioneDatiGeo = False
 
         agg.OstruzioneEsterna_d = d * 100
@@ -1200,7 +1200,7 @@ Public Class ctrRelazione_Wizard_Serramenti
         On Error Resume Next
         CalcolaU = Archivi.Elementi.clWizardStrutture_Serramento.CalcolaU(
             cmbTelaio.SelectedIndex, cmbVetro.SelectedIndex,
-            Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.solo_Vetro, g_gl_n, Uf, Ug)
+            Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Nessuna, g_gl_n, Uf, Ug)
     End Function
 
     ''' <summary>
@@ -1411,7 +1411,7 @@ Public Class ctrRelazione_Wizard_Serramenti
     Private Function Calcola_DR() As Single
         On Error Resume Next
         If Me.cmbChiusure.SelectedIndex = 0 Then
-            Calcola_DR = Archivi.Elementi.Finestra.Calcola_DR(Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.solo_Vetro, 2)
+            Calcola_DR = Archivi.Elementi.Finestra.Calcola_DR(Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Nessuna, 2)
         Else
             Calcola_DR = Archivi.Elementi.Finestra.Calcola_DR(Me.cmbChiusure.SelectedIndex - 1, 2)
         End If

@@ -40,7 +40,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.DisperdeVerso = "Esterno"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
             ' All four wall options use type M and differ only in name suffix and boundary.
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.M
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             ' Every structure takes the same finish colour from the wizard, and its construction
@@ -68,7 +68,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             ' riscaldata" boundary; only the name suffix tells them apart.
             s.DisperdeVerso = "Zona non riscaldata"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.M
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -88,7 +88,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
             s.DisperdeVerso = "Zona non riscaldata"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.M
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
             s.ValoreRicavatoDa = "UNITR 22552:2024"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -108,7 +108,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
             s.DisperdeVerso = "Edificio confinante riscaldato"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.M
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -131,7 +131,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
             ' All three ceiling options share type Soffitto_o_Copertura; the boundary separates
             ' outside, attic and adjacent heated building.
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Soffitto_o_Copertura
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -151,7 +151,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
             s.DisperdeVerso = "Zona non riscaldata"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Soffitto_o_Copertura
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -171,7 +171,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
             s.DisperdeVerso = "Edificio confinante riscaldato"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Soffitto_o_Copertura
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -195,7 +195,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
             ' Every floor option, including garage, cellar and the adjacent building, uses type
             ' Pav_a_contatto_con_Terreno; only the boundary distinguishes them.
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Pav_a_contatto_con_Terreno
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -217,7 +217,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             ' or the adjacent heated building.
             s.DisperdeVerso = "Terreno"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Pav_a_contatto_con_Terreno
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -247,7 +247,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
             s.DisperdeVerso = "Edificio confinante riscaldato"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Pav_a_contatto_con_Terreno
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -269,7 +269,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             ' is what separates them.
             s.DisperdeVerso = "Zona non riscaldata"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Pav_a_contatto_con_Terreno
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
@@ -289,7 +289,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.Autore = TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong
             s.DisperdeVerso = "Zona non riscaldata"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
-            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Pav_a_contatto_con_Terreno
+            s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
             s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura

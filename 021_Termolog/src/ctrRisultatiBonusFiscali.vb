@@ -189,11 +189,11 @@ Public Class ctrRisultatiBonusFiscali
 
                     Select Case item.Tipo
 
-                        Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_Solare, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovaPompaDiCalore, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneBoiler, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneScambiatore, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_VMC_meccanico
+                        Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
 
                             fileWriter.WriteLine(HTML_ElementoLista_Open)
                             fileWriter.WriteLine(item.TestoSostituzione)
@@ -203,11 +203,11 @@ Public Class ctrRisultatiBonusFiscali
 
                         ' These substitution types are listed only when Superbonus is active. Any
                         ' type not named in either group is never listed.
-                        Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneTerminaliSoloVMC, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneTerminaliSoloUTA, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneTerminali, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_solare, _
-                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_VMC_meccanico_centralizzato
+                        Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE, _
+                             Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
 
                             If ClGlobal.prog.SuperBonus Then
 
@@ -272,8 +272,8 @@ Public Class ctrRisultatiBonusFiscali
         sBuild.AppendLine(".sfondo_ecobonus{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreChiaroBonus(clSingoloBonus.E_TIPO_BONUS.Ecobonus, False)) & "}")
         sBuild.AppendLine(".sfondo_ecobonus_scuro{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreScuroBonus(clSingoloBonus.E_TIPO_BONUS.Ecobonus, False)) & "}")
 
-        sBuild.AppendLine(".sfondo_facciata{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreChiaroBonus(clSingoloBonus.E_TIPO_BONUS.EcobonusFacciate, False)) & "}")
-        sBuild.AppendLine(".sfondo_facciata_scuro{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreScuroBonus(clSingoloBonus.E_TIPO_BONUS.EcobonusFacciate, False)) & "}")
+        sBuild.AppendLine(".sfondo_facciata{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreChiaroBonus(clSingoloBonus.E_TIPO_BONUS.BONUS_FACCIATE, False)) & "}")
+        sBuild.AppendLine(".sfondo_facciata_scuro{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreScuroBonus(clSingoloBonus.E_TIPO_BONUS.BONUS_FACCIATE, False)) & "}")
 
         sBuild.AppendLine(".sfondo_super{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreChiaroBonus(clSingoloBonus.E_TIPO_BONUS.SuperBonus, False)) & "}")
         sBuild.AppendLine(".sfondo_super_scuro{background-color:" & CostantiColori.ColorToHEX(clSingoloBonus.ColoreScuroBonus(clSingoloBonus.E_TIPO_BONUS.SuperBonus, False)) & "}")
@@ -443,7 +443,7 @@ Public Class ctrRisultatiBonusFiscali
         If ClGlobal.prog.SuperBonusProgettista Then
             ' The demolition-and-reconstruction row appears only in designer mode, so the
             ' right-hand table has one row fewer otherwise.
-            HTML_ScriviRigaEdificio_SINO(fileWriter, "L’intervento è una demolizione e ricostruzione", ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Demolizione_ricostruzione)
+            HTML_ScriviRigaEdificio_SINO(fileWriter, "L’intervento è una demolizione e ricostruzione", ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione)
         End If
 
         HTML_ScriviRigaEdificio_SINO(fileWriter, "L’intervento comporta il salto di 2 classi energetiche", vd.DatiInput.SaltoDueClassi)
@@ -541,7 +541,7 @@ Public Class ctrRisultatiBonusFiscali
                 spesaMax += Math.Round(Certificazione.ValutazioneDetrazioni.LimiteSpesaSuperbonus_Schermature(scenario.ValutazioneDetrazioni.DatiInput, scenario.ValutazioneDetrazioni.DatiOutput.Superficie25, 110), 2)
                 detrazMax = spesaMax * 1.1
                 noteAggiuntiva = "&nbsp;"
-                If scenario.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneBoiler) OrElse scenario.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneScambiatore) OrElse scenario.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_VMC_meccanico) Then
+                If scenario.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE) OrElse scenario.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE) OrElse scenario.HaSostituzioneDi(Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE) Then
                     noteAggiuntiva = "il costo è comprensivo di installazione di pellicole solari e/o schermature mobili e/o chiusure oscuranti"
                 End If
                 HTML_ScriviRigaScenarioSuperbonus(fileWriter, "Sostituzione dei serramenti​", .CostoSerramenti.ToString("N2"), spesaMax, detrazMax, .SuperficieSerramenti.ToString("N2"), noteAggiuntiva)
@@ -655,25 +655,25 @@ Public Class ctrRisultatiBonusFiscali
 
         Select Case s.Tipo
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_Solare, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovaPompaDiCalore
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
 
-                HTML_ScriviRigaScenario(fileWriter, s.TestoSostituzione, s.CostoOutput, s.Area, s.Note, (s.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte))
+                HTML_ScriviRigaScenario(fileWriter, s.TestoSostituzione, s.CostoOutput, s.Area, s.Note, (s.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE))
 
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneBoiler, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneScambiatore, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_VMC_meccanico
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
 
                 HTML_ScriviRigaScenario(fileWriter, "&nbsp;&nbsp;&bull;" & s.TestoSostituzione, Math.Round(s.CostoOutput, 2).ToString("N2") & " €", "-", s.Note)
 
 
-            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneTerminaliSoloVMC, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneTerminaliSoloUTA, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneVentilconvettore, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ACS_SostituzioneTerminali, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_solare, _
-                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuovoImpianto_VMC_meccanico_centralizzato
+            Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE, _
+                 Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
 
                 If ClGlobal.prog.SuperBonus Then
 
@@ -743,15 +743,15 @@ Public Class ctrRisultatiBonusFiscali
                     coloreBordo = "sfondo_casa_scuro"
 
 
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BonusRistrutturazione, _
-                    Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.EcobonusFacciate
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUSCASA, _
+                    Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.BONUS_FACCIATE
 
 
                     coloreSfondo = "sfondo_facciata"
                     coloreBordo = "sfondo_facciata_scuro"
 
                 Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SuperBonus, _
-                     Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SismaBonusSuperBonus
+                     Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.SISMABONUS
 
                     ' The year checks differ by bonus type. Superbonus and Sismabonus keep full
                     ' colours up to annoDataDIA 2023. Intervento_e keeps them only in 2024, and
@@ -772,7 +772,7 @@ Public Class ctrRisultatiBonusFiscali
 
                     End If
 
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.EcoSismaBonus_Intervento_e
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_SISMABONUS_UNA_CLASSE
 
                     If ClGlobal.prog.annoDataDIA = 2024 Then
 
@@ -790,7 +790,7 @@ Public Class ctrRisultatiBonusFiscali
 
                     End If
 
-                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.EcoSismaBonus_Intervento_f
+                Case Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS.ECOBONUS_SISMABONUS_DUE_CLASSE
 
                     If ClGlobal.prog.annoDataDIA = 2025 Then
 

@@ -57,7 +57,7 @@ Public Class ctrRisultati_Condominio
     Private Sub btnStampa_assev_Click(sender As Object, e As EventArgs) Handles btnStampa_assev.Click
         On Error Resume Next
         Dim Configurato As Boolean = False
-        Using Stampa As New FrmStampaAutomatica(ClGlobal.prog, ClGlobal.edificio, ClGlobal.folderTemp, "", ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE_Condominio, Configurato, IO.Path.Combine(Programma.Folder_Templates(), "AsseverazioneCondominio.txt"), Nothing)
+        Using Stampa As New FrmStampaAutomatica(ClGlobal.prog, ClGlobal.edificio, ClGlobal.folderTemp, "", ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE, Configurato, IO.Path.Combine(Programma.Folder_Templates(), "AsseverazioneCondominio.txt"), Nothing)
             ' Configurato is passed to the constructor first, and the dialog opens only if it is
             ' still False.
             If Configurato = False Then

@@ -313,15 +313,15 @@ Partial Public Class ctrRisultati_Diagramma
             ' generators take it from the PompaElettrica flag of their clPompaDiCalore record,
             ' solar generators always set it, and every other category leaves it False.
             Dim PEGE As Boolean = False
-            If gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore Or gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
+            If gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                 ' Heat pumps and electric generators are both read through clPompaDiCalore with
                 ' the PompaDiCalore category. Only PompaElettrica is kept, and the object is
                 ' dropped right after.
-                Dim PA As New Archivi.clPompaDiCalore(FolderTemp, gener.GUID_appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, gener.Servizio)
+                Dim PA As New Archivi.clPompaDiCalore(FolderTemp, gener.GUID_appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gener.Servizio)
                 PA.CaricaDaXML(gener.GUID_XML, gener.GUID_appartenenza)
                 PEGE = PA.PompaElettrica
                 PA = Nothing
-            ElseIf gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Solare Then
+            ElseIf gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SOLARE_TERMICO Then
 
                 PEGE = True
             End If
@@ -432,12 +432,12 @@ Partial Public Class ctrRisultati_Diagramma
             Dim genela As Archivi.clGeneratore_DB = central.generatori_DB.FindById(gen.ID_DB)
             Dim gener As Archivi.clGeneratoreBase_XML = central.generatori_XML.FindByGUID_XML(genela.GUID_XML)
             Dim PEGE As Boolean = False
-            If gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore Or gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico Then
-                Dim PA As New Archivi.clPompaDiCalore(FolderTemp, gener.GUID_appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, gener.Servizio)
+            If gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
+                Dim PA As New Archivi.clPompaDiCalore(FolderTemp, gener.GUID_appartenenza, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gener.Servizio)
                 PA.CaricaDaXML(gener.GUID_XML, gener.GUID_appartenenza)
                 PEGE = PA.PompaElettrica
                 PA = Nothing
-            ElseIf gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Solare Then
+            ElseIf gener.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SOLARE_TERMICO Then
 
                 PEGE = True
             End If

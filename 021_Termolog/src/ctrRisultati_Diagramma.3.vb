@@ -166,8 +166,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             ' linked to this system and its service is heating or
                                             ' combined heating and cooling.
                                             If .Item(u).GUID_SI_H = Edificio.SistemiImpiantistici_H.Item(ih).GUID And _
-                                                (.Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.RISCALDAMENTO Or _
-                                                 .Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.H Or _
+                                                 .Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.HC) Then
                                                 Dim NodoUTA As New DevComponents.Tree.Node()
                                                 NodoUTA.Text = "UTA"
                                                 NodoUTA.Expanded = True
@@ -192,8 +192,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             'Se utilizzato da un impianto solare
                                             If .Item(a).boolUtilizzatoDaSistemaSolareTermico_2013 Then Continue For
                                             If .Item(a).GUID_SI_H = Edificio.SistemiImpiantistici_H.Item(ih).GUID And _
-                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO Or _
-                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Or _
+                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
 
                                                 Dim NodoACC As New DevComponents.Tree.Node()
                                                 NodoACC.Text = "ACC"
@@ -216,8 +216,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             'Se utilizzato da un impianto solare
                                             If Not .Item(a).boolUtilizzatoDaSistemaSolareTermico_2013 Then Continue For
                                             If .Item(a).GUID_SI_H = Edificio.SistemiImpiantistici_H.Item(ih).GUID And _
-                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO Or _
-                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Or _
+                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
 
                                                 Dim NodoACC As New DevComponents.Tree.Node()
                                                 NodoACC.Text = "ACC"
@@ -236,8 +236,8 @@ Partial Public Class ctrRisultati_Diagramma
                                         For g As Integer = 0 To .Count - 1
                                             If .Item(g).Stato <> "STATODIFATTO" Then Continue For
                                             If .Item(g).GUID_SI_H = Edificio.SistemiImpiantistici_H.Item(ih).GUID And _
-                                                (.Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO Or _
-                                                 .Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Or _
+                                                 .Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
                                                 Dim NodoGen As New DevComponents.Tree.Node()
                                                 ' The Tag shows the generator's Text with "Sistema
                                                 ' di generazione" removed, followed by the system
@@ -321,8 +321,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             ' Hot-water storage is matched on GUID_SI_W, with
                                             ' service SANITARIO or RISCALDAMENTO_RAFFREDDAMENTO.
                                             If .Item(a).GUID_SI_W = Edificio.SistemiImpiantistici_W.Item(iw).GUID And _
-                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SANITARIO Or _
-                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Or _
+                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
 
                                                 Dim NodoACC As New DevComponents.Tree.Node()
                                                 NodoACC.Text = "ACC"
@@ -342,8 +342,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             'Se utilizzato da un impianto solare
                                             If Not .Item(a).boolUtilizzatoDaSistemaSolareTermico_2013 Then Continue For
                                             If .Item(a).GUID_SI_W = Edificio.SistemiImpiantistici_W.Item(iw).GUID And _
-                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SANITARIO Or _
-                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Or _
+                                                 .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
 
                                                 Dim NodoACC As New DevComponents.Tree.Node()
                                                 NodoACC.Text = "ACC"
@@ -364,8 +364,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             ' generator, and the collector found below is added as
                                             ' its sibling.
                                             If .Item(g).GUID_SI_W = Edificio.SistemiImpiantistici_W.Item(iw).GUID And _
-                                                (.Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.SANITARIO Or _
-                                                .Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Or _
+                                                .Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) Then
                                                 Dim NodoGen As New DevComponents.Tree.Node()
                                                 Dim s As String = .Item(g).Text.Replace("Sistema di generazione", "")
                                                 NodoGen.Text = "CT"
@@ -456,8 +456,8 @@ Partial Public Class ctrRisultati_Diagramma
                                             ' Cooling air handlers match on GUID_SI_C, with
                                             ' service RAFFRESCAMENTO or the combined service.
                                             If .Item(u).GUID_SI_C = Edificio.SistemiImpiantistici_C.Item(ic).GUID And
-                                                (.Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.RAFFRESCAMENTO Or
-                                                .Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.RISCALDAMENTO_RAFFREDDAMENTO) Then
+                                                (.Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.C Or
+                                                .Item(u).Servizio = Archivi.cl_UTA.E_SERVIZIO_UTA.HC) Then
                                                 Dim NodoUTA As New DevComponents.Tree.Node()
                                                 NodoUTA.Text = "UTA"
                                                 NodoUTA.Expanded = True
@@ -478,7 +478,7 @@ Partial Public Class ctrRisultati_Diagramma
                                             ' service. Tanks with the combined service are not
                                             ' drawn on this tab.
                                             If .Item(a).GUID_SI_C = Edificio.SistemiImpiantistici_C.Item(ic).GUID And
-                                                .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO Then
+                                                .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
 
                                                 Dim NodoACC As New DevComponents.Tree.Node()
                                                 NodoACC.Text = "SOL"
@@ -497,7 +497,7 @@ Partial Public Class ctrRisultati_Diagramma
                                             If .Item(a).Stato <> "STATODIFATTO" Then Continue For
                                             'Se utilizzato da un impianto solare
                                             If Not .Item(a).boolUtilizzatoDaSistemaSolareTermico_2013 Then Continue For
-                                            If .Item(a).GUID_SI_C = Edificio.SistemiImpiantistici_C.Item(ic).GUID And .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO Then
+                                            If .Item(a).GUID_SI_C = Edificio.SistemiImpiantistici_C.Item(ic).GUID And .Item(a).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                                                 Dim NodoACC As New DevComponents.Tree.Node()
                                                 NodoACC.Text = "SOL"
                                                 NodoACC.Expanded = True
@@ -515,7 +515,7 @@ Partial Public Class ctrRisultati_Diagramma
                                             If .Item(g).Stato <> "STATODIFATTO" Then Continue For
                                             ' The first matching cooling plant ends the search,
                                             ' and rootBase stays on the node above it.
-                                            If .Item(g).GUID_SI_C = Edificio.SistemiImpiantistici_C.Item(ic).GUID And .Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO Then
+                                            If .Item(g).GUID_SI_C = Edificio.SistemiImpiantistici_C.Item(ic).GUID And .Item(g).Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                                                 Dim NodoGen As New DevComponents.Tree.Node()
                                                 Dim s As String = .Item(g).Text.Replace("Sistema di generazione", "")
                                                 NodoGen.Text = "CT"

@@ -61,7 +61,7 @@ Partial Public Class ctrRisultati_Diagramma
                 'Ricerco i sistemi impiantistici
                 Select Case Edificio.CentraliTermiche(index).Servizio
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_acqua_calda_sanitaria
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
 
                         ' Maximum equals the number of systems and Value rises by one per system.
                         ' With 4 systems it goes 1, 2, 3, 4 and never exceeds Maximum. With no
@@ -118,7 +118,7 @@ Partial Public Class ctrRisultati_Diagramma
                                         If Not accumulo.boolUtilizzatoDaSistemaSolareTermico_2013 Then
 
                                             If Edificio.Accumuli(index_AC).GUID_SI_H = Edificio.SistemiImpiantistici_H(IndexSI).GUID And _
-                                                Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
+                                                Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
 
                                                 Dim nodoAC As New DevComponents.Tree.Node
                                                 nodoAC.Text = TagliaStringa(Edificio.Accumuli(index_AC).Nome)
@@ -153,7 +153,7 @@ Partial Public Class ctrRisultati_Diagramma
                                         If accumulo.boolUtilizzatoDaSistemaSolareTermico_2013 Then
 
                                             If Edificio.Accumuli(index_AC).GUID_SI_H = Edificio.SistemiImpiantistici_H(IndexSI).GUID And _
-                                                Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
+                                                Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
 
                                                 Dim nodoAC As New DevComponents.Tree.Node
                                                 nodoAC.Text = TagliaStringa(Edificio.Accumuli(index_AC).Nome)
@@ -206,7 +206,7 @@ Partial Public Class ctrRisultati_Diagramma
 
                         Next
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                         ProgressBar1.Maximum = Edificio.SistemiImpiantistici_W.Count
 
@@ -254,7 +254,7 @@ Partial Public Class ctrRisultati_Diagramma
                                 ' cooling service is drawn. Tank state is not checked here.
                                 For index_AC As Integer = 0 To Edificio.Accumuli.Count - 1
                                     If Edificio.Accumuli(index_AC).GUID_SI_W = Edificio.SistemiImpiantistici_W(IndexSI).GUID And _
-                                        Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento Then
+                                        Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
 
                                         Dim nodoAC As New DevComponents.Tree.Node
                                         nodoAC.Text = TagliaStringa(Edificio.Accumuli(index_AC).Nome)
@@ -313,7 +313,7 @@ Partial Public Class ctrRisultati_Diagramma
 
                         Next
 
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_calda_sanitaria
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
 
                         ProgressBar1.Maximum = Edificio.SistemiImpiantistici_C.Count
 
@@ -332,7 +332,7 @@ Partial Public Class ctrRisultati_Diagramma
                                 'Creo il nodo dell'accumulo.
                                 For index_AC As Integer = 0 To Edificio.Accumuli.Count - 1
                                     If Edificio.Accumuli(index_AC).GUID_SI_C = Edificio.SistemiImpiantistici_C(IndexSI).GUID And _
-                                        Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_calda_sanitaria Then
+                                        Edificio.Accumuli(index_AC).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
 
                                         Dim nodoAC As New DevComponents.Tree.Node
                                         nodoAC.Text = TagliaStringa(Edificio.Accumuli(index_AC).Nome)
@@ -359,7 +359,7 @@ Partial Public Class ctrRisultati_Diagramma
                                     Dim UTA As cl_UTA = Edificio.UTA(index_UTA)
                                     If UTA.Stato = "STATODIFATTO" Then
                                         If UTA.GUID_SI_H = Edificio.SistemiImpiantistici_H(IndexSI).GUID And _
-                                        (UTA.Servizio = cl_UTA.E_SERVIZIO_UTA.Riscaldamento Or UTA.Servizio = cl_UTA.E_SERVIZIO_UTA.Raffrescamento_e_riscaldamento) Then
+                                        (UTA.Servizio = cl_UTA.E_SERVIZIO_UTA.H Or UTA.Servizio = cl_UTA.E_SERVIZIO_UTA.HC) Then
 
                                             Dim nodoUTA As New DevComponents.Tree.Node
                                             nodoUTA.Text = TagliaStringa(UTA.Nome)

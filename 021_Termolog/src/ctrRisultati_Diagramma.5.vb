@@ -527,7 +527,7 @@ Partial Public Class ctrRisultati_Diagramma
                 Nu = Val(TipoAtt(av))
                 ' For this activity the memo count is ignored and the zone's useful area is used
                 ' as Nu.
-                If nTipoAtt = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.pubblici_esercizi Then Nu = ziIDX.SupUtile
+                If nTipoAtt = mdTipoAttivita_ACS_NonResidenziale.E_TIPO_ATTIVITA_ACS_2013.Esercizio_commerciale_senza_obbligo_servizi_igienici Then Nu = ziIDX.SupUtile
                 a = mdTipoAttivita_ACS_NonResidenziale.TipoAttivita_ACS_2013_DaEnum_aA(nTipoAtt)
                 ziIDX.outINV.Qhw_2013_Nu.Add(Nu)
                 ziIDX.outINV.Qhw_2013_a.Add(a)

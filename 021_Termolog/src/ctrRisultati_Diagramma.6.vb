@@ -526,7 +526,7 @@ Partial Public Class ctrRisultati_Diagramma
         griglia.ListBoxSelectionMode = SelectionMode.One 'Una cella selezionabile
         griglia.BackColor = Color.White
         griglia.Properties.BackgroundColor = Color.White
-        griglia.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextColumn
+        griglia.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Right
 
         griglia.ColCount = 14
         griglia.RowCount = 10
@@ -551,7 +551,7 @@ Partial Public Class ctrRisultati_Diagramma
         griglia.ListBoxSelectionMode = SelectionMode.One 'Una cella selezionabile
         griglia.BackColor = Color.White
         griglia.Properties.BackgroundColor = Color.White
-        griglia.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.NextColumn
+        griglia.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Right
 
         griglia.ColCount = 14
         griglia.RowCount = 20

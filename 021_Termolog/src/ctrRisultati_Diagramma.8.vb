@@ -191,7 +191,7 @@ Partial Public Class ctrRisultati_Diagramma
 
         ' The layout depends on the whole saved project, not on si. It is analytic when any
         ' analytic heating system or any cooling system is present, and tabular otherwise.
-        If clSalvataggio.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Riscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_NULLO) OrElse clSalvataggio.PresentiSI_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Raffrescamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_NULLO) Then
+        If clSalvataggio.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Riscaldamento, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ALTRO) OrElse clSalvataggio.PresentiSI_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ALTRO) Then
             ' After the five header rows riga is 6, so riga - 5 is row 1. The title written
             ' there as DISTRIBUZIONE1 is replaced by the analytic title.
             griglia(riga - 5, 1).Text = My.Resources.DISTRIBUZIONE_ANALITICA

@@ -91,8 +91,8 @@ Partial Public Class ctrRisultati_Diagramma
         ' The layout is chosen from the loaded S, not from this plant. The analytic layout is used
         ' when S has heating expansion systems computed analytically, or heating ventilation
         ' systems; otherwise the tabular layout is used.
-        If S.PresentiSI_Analitici_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Espansione, clDati.E_SINGOLO_SERVIZIO.Riscalda) _
-        OrElse S.PresentiSI_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Ventilazione, clDati.E_SINGOLO_SERVIZIO.Riscalda) Then 'se ci sono si deve cambiare la dicitura
+        If S.PresentiSI_Analitici_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, clDati.E_SINGOLO_SERVIZIO.H) _
+        OrElse S.PresentiSI_perServizio(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, clDati.E_SINGOLO_SERVIZIO.H) Then 'se ci sono si deve cambiare la dicitura
 
             ' At this point numero_riga is 6 (title 1, spacer 2, plant name 3, spacer 4, month
             ' header 5), so numero_riga - 5 is the title row. The DISTRIBUZIONE1 text written

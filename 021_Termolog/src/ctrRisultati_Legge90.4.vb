@@ -76,7 +76,7 @@ Partial Public Class ctrRisultati_Legge90
 
         If Not ok Then
             If AbilitazioneCache.Cache.AbilitatoDiagnosi(True) AndAlso AbilitazioneCache.Cache.AbilitatoContabilizzazione(True) Then
-                ok = (ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi OrElse ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneImmobile_Italiano) AndAlso Not ClGlobal.prog.SoloCERTIFICAZIONE
+                ok = (ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi OrElse ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Contabilizzazione) AndAlso Not ClGlobal.prog.SoloCERTIFICAZIONE
             End If
         End If
 

@@ -136,7 +136,7 @@ Partial Public Class ctrRisultati_MotoreOrario
 
         ' usaTempAria is forced only on the first run of a window-replacement project.
         ' SettatoAshrae is set right after, so later runs leave the value as they find it.
-        If ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.eReplaceWindows AndAlso Not Me.MotoreOrario.SettatoAshrae Then
+        If ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Sostituzione_infissi AndAlso Not Me.MotoreOrario.SettatoAshrae Then
             Me.MotoreOrario.usaTempAria = True
         End If
         Me.MotoreOrario.SettatoAshrae = True
@@ -153,13 +153,13 @@ Partial Public Class ctrRisultati_MotoreOrario
         If frmP.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Return False
 
         'calcolo l'involucro  (prima il nominale che in effetti confluisce in quello orario che viene successivamente aggiornato)
-        Me.involucroOrario = CType(CalcolaInvolucro_Legge90(ClGlobal.E_COSA_CALCOLO.NON_CALCOLARE, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EffettivoOrario, Me.ProgressBar1, Me.lblStato), clInvolucro_2017)
+        Me.involucroOrario = CType(CalcolaInvolucro_Legge90(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Me.ProgressBar1, Me.lblStato), clInvolucro_2017)
         ' A building without a ventilation plant copies the effective envelope into the reference
         ' one instead of calculating the nominal envelope.
         If ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-            Call CopiaInvolucro_EffettivoRiferimento(ClGlobal.E_COSA_CALCOLO.NON_CALCOLARE)
+            Call CopiaInvolucro_EffettivoRiferimento(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         Else
-            Call CalcolaInvolucro_Legge90(ClGlobal.E_COSA_CALCOLO.NON_CALCOLARE, ClGlobal.E_COME_CALCOLO_INVOLUCRO.NominaleNormativo, Me.ProgressBar1, Me.lblStato)
+            Call CalcolaInvolucro_Legge90(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Me.ProgressBar1, Me.lblStato)
         End If
 
         'salva profili ideali
@@ -723,7 +723,7 @@ Partial Public Class ctrRisultati_MotoreOrario
         Call MotoreOrario_CalcolaImpianto()
         Call new_load2()
         Me.PanelCalcolo.Visible = False
-        If Me.MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Solo_impianto Then
+        If Me.MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio Then
             'faccio uscire la zona l'impianto è stato calcolato
             Me.CtrMotoreOrario_Calcolo1.settaZonaLocaleAppenaCalcolato(ClGlobal.prog.IstanzaProprieta.GetGUIDZona(Me.MotoreOrario.LastZona), Me.MotoreOrario.LastGUIDLocale)
         End If

@@ -57,10 +57,10 @@ Partial Class ctrRisultati_RisparmioSemplificato
         GridBaseStyle9.StyleInfo.Font.Facename = "Tahoma"
         GridBaseStyle9.StyleInfo.Interior = New Syncfusion.Drawing.BrushInfo(System.Drawing.SystemColors.Window)
         GridBaseStyle10.Name = "Header"
-        GridBaseStyle10.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.[Single])
-        GridBaseStyle10.StyleInfo.Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.[Single])
-        GridBaseStyle10.StyleInfo.Borders.Right = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.[Single])
-        GridBaseStyle10.StyleInfo.Borders.Top = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.[Single])
+        GridBaseStyle10.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
+        GridBaseStyle10.StyleInfo.Borders.Left = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
+        GridBaseStyle10.StyleInfo.Borders.Right = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
+        GridBaseStyle10.StyleInfo.Borders.Top = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
         GridBaseStyle10.StyleInfo.CellType = "Header"
         GridBaseStyle10.StyleInfo.Font.Bold = True
         GridBaseStyle10.StyleInfo.Interior = New Syncfusion.Drawing.BrushInfo(System.Drawing.Color.WhiteSmoke)
@@ -75,7 +75,7 @@ Partial Class ctrRisultati_RisparmioSemplificato
         Me.GridRisparmio.BaseStylesMap.AddRange(New Syncfusion.Windows.Forms.Grid.GridBaseStyle() {GridBaseStyle9, GridBaseStyle10, GridBaseStyle11, GridBaseStyle12})
         Me.GridRisparmio.ColWidthEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridColWidth() {New Syncfusion.Windows.Forms.Grid.GridColWidth(0, 35)})
         Me.GridRisparmio.ControllerOptions = CType(115, Syncfusion.Windows.Forms.Grid.GridControllerOptions)
-        Me.GridRisparmio.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.WindowsThin
+        Me.GridRisparmio.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Thin
         Me.GridRisparmio.DefaultRowHeight = 18
         Me.GridRisparmio.Dock = System.Windows.Forms.DockStyle.Top
         Me.GridRisparmio.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.[Next]

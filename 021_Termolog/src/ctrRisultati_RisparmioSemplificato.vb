@@ -83,7 +83,7 @@ Public Class ctrRisultati_RisparmioSemplificato
         If scenario.GUID = GUID_Scenario AndAlso Grid_RisparmioEP IsNot Nothing AndAlso Grid_RisparmioEP.Calcolato Then
         Else
             ' Condominium scenarios are treated as an external project.
-            MostraRisparmioEP(scenario, scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.ABITAZIONE_condominio)
+            MostraRisparmioEP(scenario, scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO)
         End If
         ' This uses the width cached at the last build, so it stays valid when recomputation is
         ' skipped. The 10 matches the margin added to the grid width.

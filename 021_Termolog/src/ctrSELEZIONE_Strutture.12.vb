@@ -40,7 +40,7 @@ Partial Class ctrSELEZIONE_Strutture
                 If Archivio = False Then
                     ' Usage is checked both in the dispersion table and in the building model; for
                     ' archive items it stays False.
-                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_FINESTRA, Id, True)
+                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, Id, True)
                     pStrutturainUso = pStrutturainUso Or ClGlobal.edificio.StruturaFinestraUsata(Id)
                 End If
                 If Programma.isLogical Then
@@ -70,9 +70,9 @@ Partial Class ctrSELEZIONE_Strutture
                 If Archivio = False Then
                     ' A door is checked as E_PORTA; every other opaque kind is checked as a
                     ' vertical opaque structure.
-                    Dim pTipoStruttura As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.E_OPACA_VERTICALE
+                    Dim pTipoStruttura As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     If Cosa = frmTermolog.E_QUALE_STRUTTURA.E_PORTA Then
-                        pTipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.E_PORTA
+                        pTipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     End If
                     pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, pTipoStruttura, Id, True)
                     pStrutturainUso = pStrutturainUso Or ClGlobal.edificio.StrutturaOpacaUsata(Id)
@@ -92,7 +92,7 @@ Partial Class ctrSELEZIONE_Strutture
             Case frmTermolog.E_QUALE_STRUTTURA.E_ELEMENTO_TRASPARENTE
 
                 If Archivio = False Then
-                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_OPACA_VERTICALE, Id, True)
+                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Id, True)
                     pStrutturainUso = pStrutturainUso Or ClGlobal.edificio.StrutturaOpacaUsata(Id)
                 End If
                 Using win As New frm_Progetta(ClGlobal.folderTemp, Id, "Vetro", pFileDB, ClGlobal.prog, Me.pOwner, pStrutturainUso, Me.pOggettoDispersioni, True, Nothing, "", "")
@@ -103,7 +103,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_STRU_VS_TERRENO
                 If Archivio = False Then
-                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_TERRENO, Id, True)
+                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Id, True)
                     pStrutturainUso = pStrutturainUso Or ClGlobal.edificio.StruturaTerrenoUsata(Id)
                 End If
                 Using win As New frm_Pavimento(ClGlobal.prog, Id, Me.pOwner, pStrutturainUso, ClGlobal.folderTemp, Me.pOggettoDispersioni)
@@ -113,7 +113,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PONTE
                 If Archivio = False Then
-                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTETERMICO, Id, True)
+                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, Id, True)
                     pStrutturainUso = pStrutturainUso Or ClGlobal.edificio.StruturaPonteUsata(Id)
                 End If
                 Dim lNomefilePonteCompleto As String = String.Empty
@@ -158,7 +158,7 @@ Partial Class ctrSELEZIONE_Strutture
                     ' The external editor reports nothing back, so a recalculation is always
                     ' requested for this branch.
                     RicalcolaIsolamento = True
-                    frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(Me.pOggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTETERMICO, Id, False)
+                    frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(Me.pOggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, Id, False)
 
                     ' The bridge image is copied from the images folder into the temp folder,
                     ' overwriting any older one, only when it exists.
@@ -185,7 +185,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PRECALCOLATA
                 If Archivio = False Then
-                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_PRECALCOLATA, Id, True)
+                    pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Id, True)
                     pStrutturainUso = pStrutturainUso Or ClGlobal.edificio.StruturaPrecalcolataUsata(Id)
                 End If
                 Using win As New frm_Precalcolate(Id, Archivio, Me.pOwner, pStrutturainUso, Me.pOggettoDispersioni, frmTermolog.E_QUALE_STRUTTURA.E_PARETE, -1, "")
@@ -234,7 +234,7 @@ Partial Class ctrSELEZIONE_Strutture
 
         Select Case Cosa
             Case frmTermolog.E_QUALE_STRUTTURA.E_FINESTRA
-                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_FINESTRA, Id, False)
+                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, Id, False)
                 Using win As New frm_FinestraNew(Archivio, Id, ClGlobal.edificio, ClGlobal.prog, Me.pOwner, pStrutturainUso, ClGlobal.folderTemp, Me.pOggettoDispersioni)
                     win.InitForm()
                     pNuovoNome = win.Duplica("", "")
@@ -251,7 +251,7 @@ Partial Class ctrSELEZIONE_Strutture
                 frmTermolog.E_QUALE_STRUTTURA.E_PORTA,
                 frmTermolog.E_QUALE_STRUTTURA.E_CASSONETTO,
                 frmTermolog.E_QUALE_STRUTTURA.E_SOFFITTO
-                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_OPACA_VERTICALE, Id, False)
+                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Id, False)
                 Using win As New frm_Progetta(ClGlobal.folderTemp, Id, "Parete", pFileDB, ClGlobal.prog, Me.pOwner, pStrutturainUso, Me.pOggettoDispersioni, False, Nothing, "", "")
                     win.Tag = "A"
                     pNuovoNome = win.Duplica(True)
@@ -273,7 +273,7 @@ Partial Class ctrSELEZIONE_Strutture
                 pPrefisso = Me.tbOPACA
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_STRU_VS_TERRENO
-                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_TERRENO, Id, False)
+                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Id, False)
                 Using win As New frm_Pavimento(ClGlobal.prog, Id, Me.pOwner, pStrutturainUso, ClGlobal.folderTemp, Me.pOggettoDispersioni)
                     pNuovoNome = win.Duplica
                     Id = win.IDPavimento
@@ -281,7 +281,7 @@ Partial Class ctrSELEZIONE_Strutture
                 pPrefisso = Me.tbSTRUVSTERRENO
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PONTE
-                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTETERMICO, Id, False)
+                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, Id, False)
 
                 Dim pTemp As New PonteTermico
                 Dim pFileDB2 As String = IIf(Archivio, Programma.Nome_db, ClGlobal.File_DB)
@@ -299,7 +299,7 @@ Partial Class ctrSELEZIONE_Strutture
                     Dim listaCodici As List(Of String) = Nothing
                     Dim listaNomi As List(Of String) = clCollezionePontiTermici.GetListaNomi(pFileDB2, False, Nothing, listaCodici)
                     With New frmArchiviDuplica()
-                        Call ClGlobal.RiempiComboConVerso(.cmbVerso, clProprietaProgetto.E_TIPO_STRUTTURA.E_PONTETERMICO, , , False, False)
+                        Call ClGlobal.RiempiComboConVerso(.cmbVerso, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, , , False, False)
                         .txtCodice.AutoCompleteCustomSource = New AutoCompleteStringCollection
                         .txtCodice.AutoCompleteCustomSource.AddRange(listaCodici.ToArray)
 
@@ -406,7 +406,7 @@ Partial Class ctrSELEZIONE_Strutture
                 pPrefisso = Me.tbPONTE
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PRECALCOLATA
-                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.E_PRECALCOLATA, Id, False)
+                If Archivio = False Then pStrutturainUso = CType(Me.pOwner, frmTermolog).DISPERSIONI_UtilizzoLaStrutturaNellaTabella(CType(Me.pOwner, frmTermolog).CtrDispersioni1, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Id, False)
                 Using win As New frm_Precalcolate(Id, Archivio, Me.pOwner, pStrutturainUso, Me.pOggettoDispersioni, frmTermolog.E_QUALE_STRUTTURA.E_PARETE, -1, "")
                     win.Mostra()
                     pNuovoNome = win.Duplica("", "")

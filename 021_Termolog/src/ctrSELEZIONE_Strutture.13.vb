@@ -325,10 +325,10 @@ salta2:
                         Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_ELEMENTO_TRASPARENTE, idStruttura)
                 End Select
 
-            Case E_TIPO_STRUTTURA.APERTURA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PORTA, idStruttura)
+            Case E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PORTA, idStruttura)
             Case E_TIPO_STRUTTURA.FINESTRA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_FINESTRA, idStruttura)
             Case E_TIPO_STRUTTURA.PONTE : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PONTE, idStruttura)
-            Case E_TIPO_STRUTTURA.V_TERRA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_STRU_VS_TERRENO, idStruttura)
+            Case E_TIPO_STRUTTURA.STRU_VS_TERRENO : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_STRU_VS_TERRENO, idStruttura)
             Case E_TIPO_STRUTTURA.PRECALCOLATA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PRECALCOLATA, idStruttura)
         End Select
 

@@ -122,7 +122,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
         If AdvTree1.SelectedNode.Name = "" Then Exit Sub
 
         Dim id As Integer = 0
-        Dim TipoStru As E_TIPO_STRUTTURA = E_TIPO_STRUTTURA.E_STRUTTURE_COMPLETO
+        Dim TipoStru As E_TIPO_STRUTTURA = E_TIPO_STRUTTURA.NC
         Dim myString As String = ""
         GetElementoSelezionato(AdvTree1.SelectedNode, id, TipoStru, myString)
 

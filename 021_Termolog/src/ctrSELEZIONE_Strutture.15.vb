@@ -302,7 +302,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
                         Case "Finestre"
                             If CInt(idStr) > 0 Then
-                                Archivi.Elementi.clCollezioneGenerica.SetPercorso(Strumenti.Programma.Nome_db, CInt(idStr), pDest, Archivi.Elementi.clCollezioneGenerica.E_TIPO.finestre)
+                                Archivi.Elementi.clCollezioneGenerica.SetPercorso(Strumenti.Programma.Nome_db, CInt(idStr), pDest, Archivi.Elementi.clCollezioneGenerica.E_TIPO.FINESTRA)
                             End If
 
                         Case "Precalcolate"

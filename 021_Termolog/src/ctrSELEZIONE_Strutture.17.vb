@@ -178,13 +178,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 If f.primoVetro.NomeOpaca_Vetro <> "" Then
                     Dim vetro As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     vetro.RetrieveFromDescrizione(Programma.Nome_db, f.primoVetro.NomeOpaca_Vetro, False, Nothing)
-                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, vetro.Nome, vetro.ToXML)
+                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Materiale, vetro.Nome, vetro.ToXML)
                     gr.Add(el)
                 End If
                 If f.secondoVetro.NomeOpaca_Vetro <> "" Then
                     Dim vetro As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     vetro.RetrieveFromDescrizione(Programma.Nome_db, f.secondoVetro.NomeOpaca_Vetro, False, Nothing)
-                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, vetro.Nome, vetro.ToXML)
+                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Materiale, vetro.Nome, vetro.ToXML)
                     gr.Add(el)
                 End If
                 nome = f.Nome
@@ -208,7 +208,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 If pt.Abaco_IDStruttura > 0 Then
                     Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     op.RetrieveFromId(Programma.Nome_db, pt.Abaco_IDStruttura, True, Nothing)
-                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, op.Nome, op.ToXML)
+                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Materiale, op.Nome, op.ToXML)
                     gr.Add(el)
                 End If
                 nome = pt.Nome
@@ -225,7 +225,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
             Case 7
                 Dim pr As New Elementi.Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
                 pr.RetrieveFromId(Programma.Nome_db, id, Nothing)
-                Dim el As New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.struttura_precalcolata, pr.Nome, pr.ToXML)
+                Dim el As New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Precalcolata, pr.Nome, pr.ToXML)
                 Dim gr As New Cloud.ElementiCloud
                 gr.Add(el)
                 ' Each of the two components is added only when its id is positive. Zero means no
@@ -233,13 +233,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 If pr.Comp_Id1 > 0 Then
                     Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     op.RetrieveFromId(Programma.Nome_db, pr.Comp_Id1, True, Nothing)
-                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, op.Nome, op.ToXML)
+                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Materiale, op.Nome, op.ToXML)
                     gr.Add(el)
                 End If
                 If pr.Comp_Id2 > 0 Then
                     Dim op As New Archivi.Elementi.Opaca(ClGlobal.prog, ClGlobal.folderTemp)
                     op.RetrieveFromId(Programma.Nome_db, pr.Comp_Id2, True, Nothing)
-                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.materiale1, op.Nome, op.ToXML)
+                    el = New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Materiale, op.Nome, op.ToXML)
                     gr.Add(el)
                 End If
                 nome = pr.Nome

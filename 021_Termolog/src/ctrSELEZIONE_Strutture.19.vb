@@ -91,7 +91,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Select Case pStruttura.Tipo
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     titolo1 = "Componenti opachi"
 
                     Select Case pStruttura.TipoOpaca
@@ -100,7 +100,7 @@ Partial Class ctrSELEZIONE_Strutture
                             TitoloUnita = "Cassonetti"
                         Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA
                             TitoloUnita = "Coperture"
-                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PANNELLO_VETRO
+                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                             TitoloUnita = "Vetri"
                         Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PARETE
                             TitoloUnita = "Pareti"
@@ -138,7 +138,7 @@ Partial Class ctrSELEZIONE_Strutture
                             TitoloUnita = "Soffitti"
                     End Select
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     TitoloUnita = "Strutture verso terreno"
 
             End Select
@@ -157,7 +157,7 @@ Partial Class ctrSELEZIONE_Strutture
             ' Floor B] plus Wall C gives [Wall C, Wall A, Floor B].
             For iDAT = 0 To listaValoriByUso.Item(titolo1).Count - 1
 
-                If pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI Then
+                If pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
                     If listaValoriByUso.Item(titolo1).Item(iDAT).TipoOpaca = pStruttura.TipoOpaca Then
                         listaValoriByUso.Item(titolo1).Insert(iDAT, pStruttura)
                         trovato = True
@@ -205,7 +205,7 @@ Partial Class ctrSELEZIONE_Strutture
             ' a group falls in the same branch of the Select Cases below.
             Select Case riga.Value(0).Tipo
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     TitoloUnita = "Struttura"
                     larghezzaPrimaColonna = 200
                     larghezzaGenericaColonna = 170
@@ -230,7 +230,7 @@ Partial Class ctrSELEZIONE_Strutture
                     larghezzaPrimaColonna = 275
                     larghezzaGenericaColonna = 245
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     TitoloUnita = "Struttura verso terreno"
                     larghezzaPrimaColonna = 200
                     larghezzaGenericaColonna = 170
@@ -257,7 +257,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Select Case riga.Value(0).Tipo
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     If Not raggruppaByTipo Then headerCell = stampa_cella(datarowH, "Tipo", 50)
                     headerCell = stampa_cella(datarowH, "S [mm]", 50)
                     headerCell = stampa_cella(datarowH, "A " & unitArea, 50)
@@ -295,7 +295,7 @@ Partial Class ctrSELEZIONE_Strutture
 
                 Select Case riga.Value(iStr).Tipo
 
-                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                         If Not raggruppaByTipo Then headerCell = stampa_cella(datarow, pStruttura.Tag, 50)
                         headerCell = stampa_cella(datarow, pStruttura.spessore.ToString("N1"), 50)
                         TitoloUnita = "-"
@@ -518,7 +518,7 @@ Partial Class ctrSELEZIONE_Strutture
         table.TableFormat.Borders.Color = Color.Silver
         table.TableFormat.Borders.Horizontal.Color = Color.Silver
         table.TableFormat.Borders.Vertical.Color = Color.Silver
-        table.TableFormat.Borders.BorderType = Syncfusion.DocIO.DLS.BorderStyle.Hairline
+        table.TableFormat.Borders.BorderType = Syncfusion.DocIO.DLS.BorderStyle.Single
 
         Dim style As WTableStyle = DirectCast(table.GetStyle(), WTableStyle)
         ' The table style may have no FirstRow formatting, in which case one is created before the

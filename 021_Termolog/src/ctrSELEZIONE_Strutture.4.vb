@@ -26,19 +26,19 @@ Partial Friend Class ctrSELEZIONE_Strutture
         ' An unrecognised Tag leaves tipoStru and tb as the caller passed them.
         Select Case nodo.Tag
             Case "Struttura"
-                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_OPACHE
+                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 tb = tbOPACA
             Case "Finestre"
-                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.PORTE_VETRATE
+                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 tb = tbFINESTRA
             Case "PontiTermici"
-                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.PONTI_TERMICI
+                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 tb = tbPONTE
             Case "Pavimenti"
-                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_VERSO_TERRENO
+                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 tb = tbSTRUVSTERRENO
             Case "Precalcolate"
-                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATE
+                tipoStru = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 tb = tbPRECALCOLATA
         End Select
 
@@ -157,17 +157,17 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
         Dim tb As String = String.Empty
         Select Case tipoStru
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_OPACHE
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 tb = tbOPACA
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PORTE_VETRATE
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 tb = tbFINESTRA
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTI_TERMICI
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 tb = tbPONTE
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_VERSO_TERRENO
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 tb = tbSTRUVSTERRENO
             Case clProprietaProgetto.E_TIPO_STRUTTURA.CASSONETTO
                 tb = tbOPACA
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATE
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 tb = tbPRECALCOLATA
         End Select
 
@@ -282,13 +282,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 ' If the parent has no ground folder, Find returns an empty array and indexing it
                 ' fails. The error is swallowed and the structure is not added.
                 Percorso(nodo.Nodes.Find(nodo.Name & chiaveVS_TERRENO, True)(0), _path).Nodes.Add(nodostru)
-            Case ClGlobal.E_VERSO.ZNR, ClGlobal.E_VERSO.LOCALE_NONREGOLABILE
+            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                 Percorso(nodo.Nodes.Find(nodo.Name & chiaveVS_ZNR, True)(0), _path).Nodes.Add(nodostru)
-            Case ClGlobal.E_VERSO.EDIFICIO_CATRISC
+            Case ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                 Percorso(nodo.Nodes.Find(nodo.Name & chiaveVS_EDCONFRISC, True)(0), _path).Nodes.Add(nodostru)
-            Case ClGlobal.E_VERSO.DA_ZNR_VERSO_ESTERNO
+            Case ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
                 Percorso(nodo.Nodes.Find(nodo.Name & chiaveVS_DAZNRVERSOESTERNO, True)(0), _path).Nodes.Add(nodostru)
-            Case ClGlobal.E_VERSO.LOCALE_INTERNO_STESSA_ZONA
+            Case ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA
                 Percorso(nodo.Nodes.Find(nodo.Name & chiaveVS_LOCALEINTERNOALLAZONA, True)(0), _path).Nodes.Add(nodostru)
         End Select
     End Sub

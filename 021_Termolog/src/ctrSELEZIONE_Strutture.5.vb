@@ -313,18 +313,18 @@ Partial Friend Class ctrSELEZIONE_Strutture
                             Case ClGlobal.E_VERSO.Esterno
                                 tipo = "&&&S1"
 
-                            Case ClGlobal.E_VERSO.Non_riscaldato
+                            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                                 tipo = "&&&S2"
 
-                            Case ClGlobal.E_VERSO.Terreno, ClGlobal.E_VERSO.Aria_esterna
+                            Case ClGlobal.E_VERSO.Terreno, ClGlobal.E_VERSO.ESTERNO
                                 tipo = "&&&S3"
 
-                            Case ClGlobal.E_VERSO.Locale_non_riscaldato_parzialmente_interrato
+                            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                                 tipo = "&&&S4"
 
-                            Case ClGlobal.E_VERSO.Locale_non_riscaldato_perimetro_disperdente
+                            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                                 tipo = "&&&S5"
-                            Case ClGlobal.E_VERSO.Locale_non_riscaldato_non_perimetro_disperdente
+                            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                                 tipo = "&&&S6"
 
                         End Select
@@ -375,18 +375,18 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         Case ClGlobal.E_VERSO.Esterno
                             tipo = "&&&S1"
 
-                        Case ClGlobal.E_VERSO.Non_riscaldato
+                        Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                             tipo = "&&&S2"
 
-                        Case ClGlobal.E_VERSO.Terreno, ClGlobal.E_VERSO.Aria_esterna
+                        Case ClGlobal.E_VERSO.Terreno, ClGlobal.E_VERSO.ESTERNO
                             tipo = "&&&S3"
 
-                        Case ClGlobal.E_VERSO.Locale_non_riscaldato_parzialmente_interrato
+                        Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                             tipo = "&&&S4"
 
-                        Case ClGlobal.E_VERSO.Locale_non_riscaldato_perimetro_disperdente
+                        Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                             tipo = "&&&S5"
-                        Case ClGlobal.E_VERSO.Locale_non_riscaldato_non_perimetro_disperdente
+                        Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                             tipo = "&&&S6"
 
                     End Select
@@ -433,34 +433,34 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     Case ClGlobal.E_VERSO.Esterno
                         tipo = "&&&S1"
 
-                    Case ClGlobal.E_VERSO.Non_riscaldato
+                    Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         tipo = "&&&S2"
-                    Case ClGlobal.E_VERSO.Terreno, ClGlobal.E_VERSO.Aria_esterna
+                    Case ClGlobal.E_VERSO.Terreno, ClGlobal.E_VERSO.ESTERNO
                         tipo = "&&&S3"
-                    Case ClGlobal.E_VERSO.Locale_non_riscaldato_parzialmente_interrato
+                    Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         tipo = "&&&S4"
-                    Case ClGlobal.E_VERSO.Locale_non_riscaldato_perimetro_disperdente
+                    Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         tipo = "&&&S5"
-                    Case ClGlobal.E_VERSO.Locale_non_riscaldato_non_perimetro_disperdente
+                    Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         tipo = "&&&S6"
                 End Select
 
                 ' The tipo is compared with E_TIPO_PRECALCOLATA values, so precalculated items can
                 ' land in six different categories. Any other tipo is never added.
                 Select Case qry("tipo")
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.P_ParetiVerticali
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.PARETE
 
                         MostraStrutture_Add(qry("DoveDisperdo"), NodoIniziale.Nodes.Find(chiavePARETE, True)(0), nodoPRECALCOLATE, "")
 
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.P_Pavimenti
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                         MostraStrutture_Add(qry("DoveDisperdo"), NodoIniziale.Nodes.Find(chiavePAVIMENTO, True)(0), nodoPRECALCOLATE, "")
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.P_Soffitti
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                         MostraStrutture_Add(qry("DoveDisperdo"), NodoIniziale.Nodes.Find(chiaveSOFFITTO, True)(0), nodoPRECALCOLATE, "")
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.P_Coperture
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                         MostraStrutture_Add(qry("DoveDisperdo"), NodoIniziale.Nodes.Find(chiaveCOPERTURA, True)(0), nodoPRECALCOLATE, "")
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.P_Porte
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                         MostraStrutture_Add(qry("DoveDisperdo"), NodoIniziale.Nodes.Find(chiavePORTA, True)(0), nodoPRECALCOLATE, "")
-                    Case Precalcolata.E_TIPO_PRECALCOLATA.P_CassonettiAvvolgibili
+                    Case Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                         MostraStrutture_Add(qry("DoveDisperdo"), NodoIniziale.Nodes.Find(chiaveCASSONETTO, True)(0), nodoPRECALCOLATE, "")
                 End Select
                 nodoPRECALCOLATE.Style = pStyleNorm

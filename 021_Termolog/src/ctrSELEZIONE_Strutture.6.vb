@@ -50,7 +50,7 @@ Partial Class ctrSELEZIONE_Strutture
         ' disperdo, 5 thickness, 6 area, 7 U, 8 C, 9 usage, 10-13 check box columns and 14 notes;
         ' the indices used below depend on this order.
         node.Cells.Add(New DevComponents.AdvTree.Cell(codice))
-        node.Cells.Add(CellSostituzione(id, Sostituzione.E_TIPO_STRUTTURAS.Opaca))
+        node.Cells.Add(CellSostituzione(id, Sostituzione.E_TIPO_STRUTTURAS.E_PARETE))
         node.Cells.Add(New DevComponents.AdvTree.Cell(tipo))
         node.Cells.Add(New DevComponents.AdvTree.Cell(disperdo))
         ' Thickness is divided by ten and shown with one decimal, e.g. 300 becomes "30.0".
@@ -230,7 +230,7 @@ Partial Class ctrSELEZIONE_Strutture
         ' connection is closed, before the tree is touched.
         Dim cn As SqlCeConnection = ClGlobal.ApriConnessioneDB(False)
         Dim czr As New Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        czr.RetrieveFromDB(cn, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.TUTTE_CALCOLABILI, ClGlobal.edificio, "", True, True, False)
+        czr.RetrieveFromDB(cn, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, True, False)
         Dim disp As Edificio.clCollezioneDispersioni_11300 = czr.GetDispersioni("")
 
 
@@ -263,20 +263,20 @@ Partial Class ctrSELEZIONE_Strutture
                     ident = String.Format("{0}", tbOPACA)
                     ' Underground opaque structures are skipped and keep whatever indicator they
                     ' already have.
-                    If str.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOTTOTERRA Then
+                    If str.TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
                         Continue For
                     End If
                 ' Opaque structures facing unheated rooms share the "KS" prefix with ordinary
                 ' opaque ones.
-                Case E_TIPO_STRUTTURA.OpacaVersoLocaleNonRiscaldato
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     ident = String.Format("{0}", tbOPACA)
                 Case E_TIPO_STRUTTURA.Precalcolata
                     ident = String.Format("{0}", tbPRECALCOLATA)
-                Case E_TIPO_STRUTTURA.OpacaControTerra
+                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     ident = String.Format("{0}", tbSTRUVSTERRENO)
                 ' Transparent structures use the "KT" prefix, the same mapping used in
                 ' CellSostituzione.
-                Case E_TIPO_STRUTTURA.Trasparente
+                Case E_TIPO_STRUTTURA.FINESTRA
                     ident = String.Format("{0}", tbPONTE)
             End Select
 
@@ -317,18 +317,18 @@ Partial Class ctrSELEZIONE_Strutture
         For Each sos As Sostituzione In ScenarioBonusFiscali.Sostituzioni
 
             ' Only substitutions of type Strutture or Completa are considered.
-            If Not ((sos.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Strutture) OrElse (sos.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Completa)) Then Continue For
+            If Not ((sos.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA) OrElse (sos.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE)) Then Continue For
 
             ' Windows match only windows and ground-facing structures match only ground-facing
             ' ones; every other kind matches any substitution that is neither.
             Select Case tipoStruttura
-                Case Sostituzione.E_TIPO_STRUTTURAS.Finestra
-                    If sos.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.Finestra Then Continue For
-                Case Sostituzione.E_TIPO_STRUTTURAS.VersoTerreno
-                    If sos.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.VersoTerreno Then Continue For
+                Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
+                    If sos.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then Continue For
+                Case Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
+                    If sos.TipoStruttura <> Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO Then Continue For
                 Case Else
-                    If (sos.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Finestra) OrElse
-                        (sos.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.VersoTerreno) Then Continue For
+                    If (sos.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA) OrElse
+                        (sos.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO) Then Continue For
             End Select
 
             ' This node is the structure after the intervention, and the cell lists the
@@ -338,14 +338,14 @@ Partial Class ctrSELEZIONE_Strutture
                 desc.Add(sos.DescPrima)
 
                 Select Case sos.TipoStruttura
-                    Case Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         nodi.Add(tbFINESTRA & sos.IdPrima & "R")
 
 
-                    Case Sostituzione.E_TIPO_STRUTTURAS.VersoTerreno
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                         nodi.Add(tbSTRUVSTERRENO & sos.IdPrima & "R")
 
-                    Case Sostituzione.E_TIPO_STRUTTURAS.Trasparente
+                    Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                         nodi.Add(tbPONTE & sos.IdPrima & "R")
 
                     Case Else
@@ -404,18 +404,18 @@ Partial Class ctrSELEZIONE_Strutture
         ' Indices follow the order of the combo items; no selection (-1) or any extra item leaves
         ' the tree unsorted.
         Select Case Me.cmbOrdinamento.SelectedIndex
-            Case 0 : ord_ = E_TIPO_ORDINAMENTO.ALFABETICO
-            Case 1 : ord_ = E_TIPO_ORDINAMENTO.ALFABETICO_INVERSO
-            Case 2 : ord_ = E_TIPO_ORDINAMENTO.AREA
-            Case 3 : ord_ = E_TIPO_ORDINAMENTO.PER_U
-            Case 4 : ord_ = E_TIPO_ORDINAMENTO.PER_C
-            Case 5 : ord_ = E_TIPO_ORDINAMENTO.PER_U_CRESCENTE
-            Case 6 : ord_ = E_TIPO_ORDINAMENTO.PER_C_CRESCENTE
-            Case 7 : ord_ = E_TIPO_ORDINAMENTO.PER_AREA_CRESCENTE
-            Case 8 : ord_ = E_TIPO_ORDINAMENTO.PER_USO
-            Case 9 : ord_ = E_TIPO_ORDINAMENTO.PER_USO_DECRE
-            Case 10 : ord_ = E_TIPO_ORDINAMENTO.PER_DISPOSIZIONE
-            Case 11 : ord_ = E_TIPO_ORDINAMENTO.PER_DISPOSIZIONE_DECRE
+            Case 0 : ord_ = E_TIPO_ORDINAMENTO.Nome_ASC
+            Case 1 : ord_ = E_TIPO_ORDINAMENTO.Nome_DESC
+            Case 2 : ord_ = E_TIPO_ORDINAMENTO.STR_Area_DESC
+            Case 3 : ord_ = E_TIPO_ORDINAMENTO.STR_U_DESC
+            Case 4 : ord_ = E_TIPO_ORDINAMENTO.STR_C_DESC
+            Case 5 : ord_ = E_TIPO_ORDINAMENTO.STR_U_ASC
+            Case 6 : ord_ = E_TIPO_ORDINAMENTO.STR_C_ASC
+            Case 7 : ord_ = E_TIPO_ORDINAMENTO.STR_Area_ASC
+            Case 8 : ord_ = E_TIPO_ORDINAMENTO.STR_Uso_ASC
+            Case 9 : ord_ = E_TIPO_ORDINAMENTO.STR_Uso_DESC
+            Case 10 : ord_ = E_TIPO_ORDINAMENTO.STR_Spess_ASC
+            Case 11 : ord_ = E_TIPO_ORDINAMENTO.STR_Spess_DESC
             Case Else : Exit Sub
         End Select
 

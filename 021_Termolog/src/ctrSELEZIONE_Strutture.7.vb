@@ -68,7 +68,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
         ' The heated zones of the current building supply the loss collections that
         ' StrutturaUsataRelazione uses to decide whether an element is used.
         collezioneZoneRiscaldate = New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        collezioneZoneRiscaldate.RetrieveFromDB(dbsqlce, clCollezione_ZoneRiscaldate.E_FILTRO.FiltroEdificio, ClGlobal.edificio, "", True, True, False)
+        collezioneZoneRiscaldate.RetrieveFromDB(dbsqlce, clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, "", True, True, False)
 
         Dim collezioneDispersioni As clCollezioneDispersioni_11300 = collezioneZoneRiscaldate.GetDispersioni("")
         ' Zones that the heated zones border; their losses are loaded only when the list is
@@ -300,7 +300,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     If sqlreader("tipo").ToString.ToLower = "Porta".ToLower Then
                         strUtilizzata = StrutturaUsataRelazione(CInt(sqlreader("IdStruttura")), clProprietaProgetto.E_TIPO_STRUTTURA.PORTA, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
                     Else
-                        strUtilizzata = StrutturaUsataRelazione(CInt(sqlreader("IdStruttura")), clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
+                        strUtilizzata = StrutturaUsataRelazione(CInt(sqlreader("IdStruttura")), clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
                     End If
 
                     Dim nota As String = ""
@@ -454,7 +454,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     Else
                         nodef.Cells.Add(New DevComponents.AdvTree.Cell(" "))
                     End If
-                    nodef.Cells.Add(Me.CellSostituzione(CInt(idstruttTMP1), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA))
+                    nodef.Cells.Add(Me.CellSostituzione(CInt(idstruttTMP1), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA))
 
                     Dim tipologia As String = ""
 
@@ -642,7 +642,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         Else
                             nodep.Cells.Add(New DevComponents.AdvTree.Cell(" "))
                         End If
-                        nodep.Cells.Add(Me.CellSostituzione(CInt(idstruttTMP1), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PONTE_TERMICO))
+                        nodep.Cells.Add(Me.CellSostituzione(CInt(idstruttTMP1), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE))
 
                         nodep.Cells.Add(New DevComponents.AdvTree.Cell(CStr(sqlreader("categoria"))))
                         nodep.Cells.Add(New DevComponents.AdvTree.Cell(ClGlobal.VERSO_DaStringaAStringaAbbreviata2(sqlreader("DoveDisperdo"))))
@@ -773,7 +773,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         Else
                             nodep.Cells.Add(New DevComponents.AdvTree.Cell(" "))
                         End If
-                        nodep.Cells.Add(Me.CellSostituzione(CInt(idstruttTMP1), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.STRUTTURA_VERSO_TERRENO))
+                        nodep.Cells.Add(Me.CellSostituzione(CInt(idstruttTMP1), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO))
 
                         nodep.Cells.Add(New DevComponents.AdvTree.Cell(tipoPavimento(CInt(sqlreader("tipo")))))
                         nodep.Cells.Add(New DevComponents.AdvTree.Cell(ClGlobal.VERSO_DaStringaAStringaAbbreviata2(sqlreader("DoveDisperdo"))))
@@ -883,7 +883,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         nodep.Cells.Add(New DevComponents.AdvTree.Cell(" "))
                     End If
                     ' The id is passed negated, so precomputed element 12 is looked up as -12.
-                    nodep.Cells.Add(Me.CellSostituzione(CInt(-CDbl(idstruttTMP1)), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PRECALCOLATA))
+                    nodep.Cells.Add(Me.CellSostituzione(CInt(-CDbl(idstruttTMP1)), Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PRECALCOLATA_nonusare))
                     nodep.Cells.Add(New DevComponents.AdvTree.Cell(String.Format("∫ {0}", TipoPrecalcolata(CInt(sqlreader("tipo"))))))
                     nodep.Cells.Add(New DevComponents.AdvTree.Cell(ClGlobal.VERSO_DaStringaAStringaAbbreviata2(sqlreader("DoveDisperdo"))))
                     ' spessore is shown divided by ten with one decimal: 250 becomes "25.0".
@@ -954,17 +954,17 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     End If
                     ' A precomputed type with no case here is left outside the tree.
                     Select Case sqlreader("tipo")
-                        Case Precalcolata.E_TIPO_PRECALCOLATA.PAR
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                             Me.Percorso2(Albero.Nodes.Item(lista(chiavePARETE)), percorso1).Nodes.Add(nodep)
-                        Case Precalcolata.E_TIPO_PRECALCOLATA.PAV
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                             Me.Percorso2(Albero.Nodes.Item(lista(chiavePAVIMENTO)), percorso1).Nodes.Add(nodep)
-                        Case Precalcolata.E_TIPO_PRECALCOLATA.CS
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                             Me.Percorso2(Albero.Nodes.Item(lista(chiaveSOFFITTO)), percorso1).Nodes.Add(nodep)
-                        Case Precalcolata.E_TIPO_PRECALCOLATA.COP
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                             Me.Percorso2(Albero.Nodes.Item(lista(chiaveCOPERTURA)), percorso1).Nodes.Add(nodep)
-                        Case Precalcolata.E_TIPO_PRECALCOLATA.PRT
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                             Me.Percorso2(Albero.Nodes.Item(lista(chiavePORTA)), percorso1).Nodes.Add(nodep)
-                        Case Precalcolata.E_TIPO_PRECALCOLATA.CASS
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                             Me.Percorso2(Albero.Nodes.Item(lista(chiaveCASSONETTO)), percorso1).Nodes.Add(nodep)
                     End Select
 

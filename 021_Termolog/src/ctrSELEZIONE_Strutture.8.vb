@@ -30,13 +30,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
                 ' Terminal and opaque structures are both looked up among the opaque structures in
                 ' use.
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TERMINALE, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StrutturaOpacaUsata(IDstru)
                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StruturaPrecalcolataUsata(IDstru)
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TERRENO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StruturaTerrenoUsata(IDstru)
 
             End Select

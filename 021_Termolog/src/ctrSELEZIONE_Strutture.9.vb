@@ -28,12 +28,12 @@ Partial Friend Class ctrSELEZIONE_Strutture
         Dim listaIndice As New List(Of Integer)
         Select Case categoria
 
-            Case clCTI_r15.E_CATEGORIA.MURATURA_IN_PIETRA 'murature abaco Ue
+            Case clCTI_r15.E_CATEGORIA.PARETI_PIETRA 'murature abaco Ue
                 lista.Add("Muratura in mattoni pieni") : listaIndice.Add(0)
                 lista.Add("Muratura in mattoni pieni faccia a vista") : listaIndice.Add(1)
                 lista.Add("Muratura in laterizio semipieno") : listaIndice.Add(2)
 
-            Case clCTI_r15.E_CATEGORIA.MURATURA_MISTA 'murature abaco Ue
+            Case clCTI_r15.E_CATEGORIA.PARETI_MATERIALE_COMPOSITO 'murature abaco Ue
 
                 lista.Add("Muratura in pietra listata con mattoni") : listaIndice.Add(3)
                 lista.Add(My.Resources.Resources.Muratura_in_pietra) : listaIndice.Add(4)
@@ -42,7 +42,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 lista.Add(My.Resources.Resources.Muratura_in_pietra_con_interca0) : listaIndice.Add(7)
 
 
-            Case clCTI_r15.E_CATEGORIA.MURATURA_ARMATA_E_CASSA_VUOTA_SEMPLICE 'murature abaco Ue 
+            Case clCTI_r15.E_CATEGORIA.PARETI_LATERIZIO_PIENO 'murature abaco Ue 
                 lista.Add(My.Resources.Resources.Muratura_mattoni_e_sassi) : listaIndice.Add(8)
                 lista.Add(My.Resources.Resources.Muratura_a_sacco_con_riempimen) : listaIndice.Add(9)
                 lista.Add(My.Resources.Resources.Muratura_in_blocchi_forati_di_) : listaIndice.Add(10)
@@ -51,7 +51,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
 
 
-            Case clCTI_r15.E_CATEGORIA.MURATURA_A_CASSA_VUOTA 'murature abaco Ue
+            Case clCTI_r15.E_CATEGORIA.PARETI_CASSA_VUOTA 'murature abaco Ue
                 lista.Add(My.Resources.Resources.Muratura_a_cassa_vuota_in_late) : listaIndice.Add(13)
                 lista.Add(My.Resources.Resources.Muratura_a_cassa_vuota_in_late0) : listaIndice.Add(14)
                 lista.Add(My.Resources.Resources.Muratura_in_mattoni_pieni_con_) : listaIndice.Add(15)
@@ -60,13 +60,13 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 lista.Add(My.Resources.Resources.Muratura_a_cassa_vuota_in_late2) : listaIndice.Add(18)
 
 
-            Case clCTI_r15.E_CATEGORIA.PARETE_PREFABBRICATA 'murature abaco Ue
+            Case clCTI_r15.E_CATEGORIA.PARETI_PREFABBRICATE 'murature abaco Ue
                 lista.Add(My.Resources.Resources.Parete_in_calcestruzzo) : listaIndice.Add(19)
                 lista.Add(My.Resources.Resources.Parete_in_laterizio_pannello_p) : listaIndice.Add(20)
                 lista.Add(My.Resources.Resources.Parete_prefabbricata_in_calces) : listaIndice.Add(21)
                 lista.Add(My.Resources.Resources.Parete_prefabbricata_in_calces0) : listaIndice.Add(22)
 
-            Case clCTI_r15.E_CATEGORIA.SOLAIO
+            Case clCTI_r15.E_CATEGORIA.SOLAI_VERSO_ESTERNO
                 lista.Add(My.Resources.Resources.Solaio_a_lastre_tralicciate_in) : listaIndice.Add(23)
                 lista.Add(My.Resources.Resources.Solaio_in_laterocemento_blocch) : listaIndice.Add(24)
                 lista.Add(My.Resources.Resources.Solaio_in_laterocemento_blocch0) : listaIndice.Add(25)
@@ -83,7 +83,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 lista.Add(My.Resources.Resources.Solaio_a_profilati_in_acciaio_) : listaIndice.Add(36)
                 lista.Add(My.Resources.Resources.Solaio_a_profilati_in_acciaio_0) : listaIndice.Add(37)
 
-            Case clCTI_r15.E_CATEGORIA.COPERTURA_PIANA
+            Case clCTI_r15.E_CATEGORIA.COPERTURE_PIANE
                 lista.Add(My.Resources.Resources.Copertura_piana_non_praticabil) : listaIndice.Add(38)
                 lista.Add(My.Resources.Resources.Copertura_piana_non_praticabil0) : listaIndice.Add(39)
                 lista.Add(My.Resources.Resources.Copertura_piana_praticabile_1) : listaIndice.Add(40)
@@ -91,7 +91,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 ' This label also appears under SOLAIO with index 23. The names stay distinct
                 ' because the index here is 42.
                 lista.Add(My.Resources.Resources.Solaio_a_lastre_tralicciate_in) : listaIndice.Add(42)
-            Case clCTI_r15.E_CATEGORIA.COPERTURA_INCLINATA
+            Case clCTI_r15.E_CATEGORIA.COPERTURE_INCLINATE
                 lista.Add(My.Resources.Resources.Copertura_inclinata_in_legno_1) : listaIndice.Add(43)
                 lista.Add(My.Resources.Resources.Copertura_inclinata_in_legno_2) : listaIndice.Add(44)
                 lista.Add(My.Resources.Resources.Copertura_inclinata_solaio_lat) : listaIndice.Add(45)
@@ -325,24 +325,24 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
         Select Case dropNode.Tag
             Case "Struttura"
-                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.PARETI
+                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 EliminaStruttura = True
                 chiave = tbOPACA
             Case "Finestre"
-                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRE
+                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 chiave = tbFINESTRA
 
             Case "PontiTermici"
-                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.PONTI_TERMICI
+                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 chiave = tbPONTE
             Case "Pavimenti"
-                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_VERSO_TERRENO
+                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 chiave = tbSTRUVSTERRENO
             Case "Soffitti"
-                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.PARETI
+                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 chiave = tbOPACA
             Case "Precalcolate"
-                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATE
+                Dim tipoStrutt As clProprietaProgetto.E_TIPO_STRUTTURA = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 chiave = tbPRECALCOLATA
         End Select
         ' And binds tighter than Or, so this reads (Ctrl And Shift) Or Trasferisci. Holding both

@@ -191,28 +191,28 @@ Partial Friend Class ctrSELEZIONE_Strutture
             Select Case i
                 Case 1
                     SottoNodo.Text = "Pareti in laterizio pieno"
-                    Categoria = clCTI_r15.E_CATEGORIA.PARETE_LATERI
+                    Categoria = clCTI_r15.E_CATEGORIA.PARETI_LATERIZIO_PIENO
                 Case 2
                     SottoNodo.Text = "Pareti in pietra"
-                    Categoria = clCTI_r15.E_CATEGORIA.PARETE_PIETRA
+                    Categoria = clCTI_r15.E_CATEGORIA.PARETI_PIETRA
                 Case 3
                     SottoNodo.Text = "Pareti in materiale composito"
-                    Categoria = clCTI_r15.E_CATEGORIA.PARETE_COMPOSITO
+                    Categoria = clCTI_r15.E_CATEGORIA.PARETI_MATERIALE_COMPOSITO
                 Case 4
                     SottoNodo.Text = "Pareti a cassa vuota"
-                    Categoria = clCTI_r15.E_CATEGORIA.PARETE_CASSAVUOTA
+                    Categoria = clCTI_r15.E_CATEGORIA.PARETI_CASSA_VUOTA
                 Case 5
                     SottoNodo.Text = "Pareti prefabbricate"
-                    Categoria = clCTI_r15.E_CATEGORIA.PARETE_PREFABBRICATA
+                    Categoria = clCTI_r15.E_CATEGORIA.PARETI_PREFABBRICATE
                 Case 6
                     SottoNodo.Text = "Solai verso esterno o verso ambienti non climatizzati"
-                    Categoria = clCTI_r15.E_CATEGORIA.SOLAIO
+                    Categoria = clCTI_r15.E_CATEGORIA.SOLAI_VERSO_ESTERNO
                 Case 7
                     SottoNodo.Text = "Coperture piane"
-                    Categoria = clCTI_r15.E_CATEGORIA.COPERTURA_PIANA
+                    Categoria = clCTI_r15.E_CATEGORIA.COPERTURE_PIANE
                 Case 8
                     SottoNodo.Text = "Coperture inclinate"
-                    Categoria = clCTI_r15.E_CATEGORIA.COPERTURA_INCLINATA
+                    Categoria = clCTI_r15.E_CATEGORIA.COPERTURE_INCLINATE
             End Select
             SottoNodo.DragDropEnabled = False
             SottoNodo.Name = "U_N_O"

@@ -25,7 +25,7 @@ Partial Public Class ctrSI_Elenco
 		ListView1.CheckBoxes = True
 		Dim iiiss As ListViewItem
 		Select Case Servizio
-				Case E_SINGOLO_SERVIZIO.Riscaldamento
+				Case E_SINGOLO_SERVIZIO.H
 					For i As Integer = 0 To ClGlobal.edificio.SistemiImpiantistici_H.Count - 1
 					' Only STATODIFATTO systems are listed, so Registra never changes the branch
 					' flags of other systems.
@@ -45,7 +45,7 @@ Partial Public Class ctrSI_Elenco
 						End With
 					End If
 					Next
-				Case E_SINGOLO_SERVIZIO.ACS
+				Case E_SINGOLO_SERVIZIO.W
 					For i As Integer = 0 To ClGlobal.edificio.SistemiImpiantistici_W.Count - 1
 					If ClGlobal.edificio.SistemiImpiantistici_W(i).Stato = "STATODIFATTO" Then
 						With ClGlobal.edificio.SistemiImpiantistici_W(i)
@@ -60,7 +60,7 @@ Partial Public Class ctrSI_Elenco
 						End With
 					End If
 					Next
-				Case E_SINGOLO_SERVIZIO.Raffrescamento
+				Case E_SINGOLO_SERVIZIO.C
 					For i As Integer = 0 To ClGlobal.edificio.SistemiImpiantistici_C.Count - 1
 					If ClGlobal.edificio.SistemiImpiantistici_C(i).Stato = "STATODIFATTO" Then
 						With ClGlobal.edificio.SistemiImpiantistici_C(i)
@@ -80,7 +80,7 @@ Partial Public Class ctrSI_Elenco
 		zn.GUID = guidzona
 		zn.Recupera_Ramificazioni_2013()
 		Select Case Servizio
-				Case E_SINGOLO_SERVIZIO.Riscaldamento
+				Case E_SINGOLO_SERVIZIO.H
 					For i As Integer = 0 To zn.Ramificazioni_H.Count - 1
 						' A branch whose system is not in the list is skipped and its flag stays
 						' as stored.
@@ -91,7 +91,7 @@ Partial Public Class ctrSI_Elenco
 							iiiss.Checked = .boolAttiva_2013
 						End With
 					Next
-				Case E_SINGOLO_SERVIZIO.ACS
+				Case E_SINGOLO_SERVIZIO.W
 					For i As Integer = 0 To zn.Ramificazioni_W.Count - 1
 						Dim sss() As ListViewItem = ListView1.Items.Find(zn.Ramificazioni_W(i).GUID_SI, False)
 						If sss.Length = 0 Then Continue For
@@ -100,7 +100,7 @@ Partial Public Class ctrSI_Elenco
 						iiiss.Checked = .boolAttiva_2013
 					End With
 					Next
-				Case E_SINGOLO_SERVIZIO.Raffrescamento
+				Case E_SINGOLO_SERVIZIO.C
 					For i As Integer = 0 To zn.Ramificazioni_C.Count - 1
 						Dim sss() As ListViewItem = ListView1.Items.Find(zn.Ramificazioni_C(i).GUID_SI, False)
 						If sss.Length = 0 Then Continue For
@@ -127,19 +127,19 @@ Partial Public Class ctrSI_Elenco
 		zn.GUID = guidzona
 		zn.Recupera_Ramificazioni_2013()
 		Select Case Servizio
-			Case E_SINGOLO_SERVIZIO.Riscaldamento
+			Case E_SINGOLO_SERVIZIO.H
 				For i As Integer = 0 To zn.Ramificazioni_H.Count - 1
 					Dim sss() As ListViewItem = ListView1.Items.Find(zn.Ramificazioni_H(i).GUID_SI, False)
 					If sss.Length = 0 Then Continue For
 					zn.Ramificazioni_H(i).boolAttiva_2013 = sss(0).Checked
 				Next
-			Case E_SINGOLO_SERVIZIO.ACS
+			Case E_SINGOLO_SERVIZIO.W
 				For i As Integer = 0 To zn.Ramificazioni_W.Count - 1
 					Dim sss() As ListViewItem = ListView1.Items.Find(zn.Ramificazioni_W(i).GUID_SI, False)
 					If sss.Length = 0 Then Continue For
 					zn.Ramificazioni_W(i).boolAttiva_2013 = sss(0).Checked
 				Next
-			Case E_SINGOLO_SERVIZIO.Raffrescamento
+			Case E_SINGOLO_SERVIZIO.C
 				For i As Integer = 0 To zn.Ramificazioni_C.Count - 1
 					Dim sss() As ListViewItem = ListView1.Items.Find(zn.Ramificazioni_C(i).GUID_SI, False)
 					If sss.Length = 0 Then Continue For

@@ -495,7 +495,7 @@ Partial Public Class ctrSI_Schema
             If creaSeNonEsiste Then 'crea ramificaizone.
                 Ramificazione_att = New TERMOLOG.Archivi.cl_Ramificazione_H(CType(TERMOLOG.Archivi.ClGlobal.edificio.SistemiImpiantistici_H.Find(guidSIF), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID)
 
-                Ramificazione_att.Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(1, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+                Ramificazione_att.Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(1, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H)
                 Zona.Ramificazioni_H.Add(Ramificazione_att)
             End If
 
@@ -544,7 +544,7 @@ Partial Public Class ctrSI_Schema
 
                 Ramificazione_att = New TERMOLOG.Archivi.cl_Ramificazione_C(CType(TERMOLOG.Archivi.ClGlobal.edificio.SistemiImpiantistici_C.Find(guidSIF), TERMOLOG.Archivi.cl_SistemaImpiantistico).GUID)
 
-                Ramificazione_att.Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(1, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+                Ramificazione_att.Nome = TERMOLOG.Archivi.cl_Ramificazione.CreaNome_Default(1, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C)
 
                 Zona.Ramificazioni_C.Add(Ramificazione_att)
             End If

@@ -590,7 +590,7 @@ Partial Public Class ctrSI_Schema
             ' Maps the service combo to the single-service value: 0 is R, 1 is W and 2 is C.
             Select Case cmbServizio.SelectedIndex
                 Case 0
-                    .Servizio = clDati.E_SINGOLO_SERVIZIO.R
+                    .Servizio = clDati.E_SINGOLO_SERVIZIO.H
                 Case 1
                     .Servizio = clDati.E_SINGOLO_SERVIZIO.W
                 Case 2

@@ -96,7 +96,7 @@ Partial Class ctrStrutture_Wizard_Serramenti
         '
         'gridFinestre
         '
-        Me.gridFinestre.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.EnableAccuracy
+        Me.gridFinestre.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.gridFinestre.AllowDrop = True
         GridBaseStyle1.Name = "Standard"
         GridBaseStyle1.StyleInfo.Font.Facename = "Segoe UI"

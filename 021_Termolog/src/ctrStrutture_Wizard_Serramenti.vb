@@ -149,7 +149,7 @@ Public Class ctrStrutture_Wizard_Serramenti
 
         ' Only the first window code in the list is loaded and the rest are ignored.
         For Each codice In elencoStrutture
-            If Archivi.Elementi.clWizardStrutture_Opaca.TipoFromCodice(codice) = Archivi.Elementi.Opaca.E_TIPO.Serramento Then
+            If Archivi.Elementi.clWizardStrutture_Opaca.TipoFromCodice(codice) = Archivi.Elementi.Opaca.E_TIPO.VETRO Then
                 Call New_Load_Serramento(codice)
                 Exit For
             End If

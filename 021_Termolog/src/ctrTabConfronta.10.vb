@@ -54,7 +54,7 @@ Partial Public Class ctrTabConfronta
         Dim collZR As New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFoldertemp)
         ' collZR is loaded once, before any replacement. Valves, ventilation, relamping and
         ' scheduling below all work on these instances.
-        collZR.RetrieveFromDB(connectionDaAprire, clCollezione_ZoneRiscaldate.E_FILTRO.Scenario_Visualizza, pEdificio, , True, True, False)
+        collZR.RetrieveFromDB(connectionDaAprire, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, pEdificio, , True, True, False)
 
         Dim collZonaConfinante As New clCollezione_ZoneConfinanti(pProgettoCorrente, pFoldertemp)
         collZonaConfinante.RetrieveFromDB_ZNR_SerreSolari(connectionDaAprire, True, False)
@@ -102,7 +102,7 @@ Partial Public Class ctrTabConfronta
             pstit = scenarioDaApplicare.Sostituzioni(npr)
 
             Select Case pstit.Tipo
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Opache, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ConfinanteOpache
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                     Dim pStruttura As clProprietaProgetto.STRUTTURA_STRUTTURE = Nothing
 
                     Select Case pstit.TipoStruttura
@@ -110,13 +110,13 @@ Partial Public Class ctrTabConfronta
 
                             ' A window replacement records its cost only under the common
                             ' transparent surface.
-                            pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente, pstit.IdDopo)
+                            pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, pstit.IdDopo)
 
                             pProgettoCorrente.InterventiProgetto.ModificaSerramentiSuSuperficieTrasparenteComune = True
                             pProgettoCorrente.InterventiProgetto.ModificaSerramentiSuSuperficieTrasparenteComune_Costo += pstit.CostoOutput
 
 
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Opaco, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Comune, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Partizione, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ZNR, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ZNR_opaco, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.ComuneNVentilata, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Bidireevlarix
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PRECALCOLATA_nonusare, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_OPACA_nonusare, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_OPACA_nonusare
 
                             ' The sign of IdDopo selects the archive. A positive id is looked up
                             ' as Opaca and falls back to ComuneNonVentilata. Zero or a negative id
@@ -127,12 +127,12 @@ Partial Public Class ctrTabConfronta
 
                                 'se la struttura non esiste la cerco fra le comuni non ventilate
                                 '2023-06-06 la seconda soluzione copriva per intervento ad un commerciale lato ZNR
-                                If pStruttura Is Nothing Then pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.ComuneNonVentilata, pstit.IdDopo)
+                                If pStruttura Is Nothing Then pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA, pstit.IdDopo)
 
                             Else
                                 'pstit.IdPrima potrebbe essere anche una intradipartimento
 
-                                pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.IntraParticella, -pstit.IdDopo)
+                                pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, -pstit.IdDopo)
 
                             End If
 
@@ -165,17 +165,17 @@ Partial Public Class ctrTabConfronta
                         ' horizontal totals. After the loop, the category that does not match
                         ' InterventoSuperficieComunePerc is reset to zero, so only one total
                         ' survives.
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
 
-                            pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.ChiusuraOrizzontaleInferiore, pstit.IdDopo)
+                            pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO, pstit.IdDopo)
                             pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali = True
                             pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali_Costo += pstit.CostoOutput
 
                             pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Orizzontali = True
                             pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Orizzontali_Costo += pstit.CostoOutput
 
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
-                            pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.ChiusuraOrizzontaleSuperiore, pstit.IdDopo)
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
+                            pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, pstit.IdDopo)
                             ' Ceiling ids go through CInt without Abs, and both sides use the
                             ' Orizzontale type code.
                             clCollezioneFinestre.AggiornaAssociazione("", connectionDaAprire, CInt(pstit.IdPrima), CInt(pstit.IdDopo), clInput_Grezzo_AlphaNumeric.E_TOC.Orizzontale, clInput_Grezzo_AlphaNumeric.E_TOC.Orizzontale)
@@ -203,7 +203,7 @@ Partial Public Class ctrTabConfronta
                     'dispersione correttore BTR 2023-07-13
                     CappottoInternoVoisin = pstit.CappottoInterno
 
-                    If pstit.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ConfinanteOpache Then
+                    If pstit.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
                         If dizio_ZNR_SERRE Is Nothing Then dizio_ZNR_SERRE = New Dictionary(Of Integer, Tuple(Of Double, Integer))
 
                         ' The unheated-zone data comes from the user-selected scenario, not from
@@ -226,15 +226,15 @@ Partial Public Class ctrTabConfronta
                         If pStruttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Then
 
                             Select Case pStruttura.TipoOpaca
-                                Case clProprietaProgetto.E_TIPO_OPACA.Verticale
+                                Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Verticali = True
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Verticali_Costo += pstit.CostoOutput
 
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Verticali = True
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Verticali_Costo += pstit.CostoOutput
-                                Case clProprietaProgetto.E_TIPO_OPACA.OrizzontaleSuperiore,
-                                     clProprietaProgetto.E_TIPO_OPACA.LatoZonaNonRiscaldata,
-                                     clProprietaProgetto.E_TIPO_OPACA.OrizzontaleInferiore
+                                Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA,
+                                     clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO,
+                                     clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali = True
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali_Costo += pstit.CostoOutput
 
@@ -246,20 +246,20 @@ Partial Public Class ctrTabConfronta
 
                         End If
 
-                        If pStruttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.IntraParticella Then
+                        If pStruttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
 
 
                             Select Case pStruttura.TipoPrecalcolata
 
-                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.Verticale
+                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Verticali = True
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Verticali_Costo += pstit.CostoOutput
 
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Verticali = True
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Verticali_Costo += pstit.CostoOutput
-                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.OrizzontaleSuperiore,
-                                     clProprietaProgetto.E_TIPO_PRECALCOLATA.LatoZonaNonRiscaldata,
-                                     clProprietaProgetto.E_TIPO_PRECALCOLATA.OrizzontaleInferiore
+                                Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA,
+                                     clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO,
+                                     clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali = True
                                     pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali_Costo += pstit.CostoOutput
 
@@ -271,7 +271,7 @@ Partial Public Class ctrTabConfronta
 
                     End If
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.TerminaliCalore
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
 
                     Dim CT1, CT2 As cl_CentraleTermica
 
@@ -346,7 +346,7 @@ Partial Public Class ctrTabConfronta
                     End If
 
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NuoviServizi_acs_H
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     Certificazione.Scenari.ApplicoSostituzioni_HoInstallatoTermico_Foto_2013(pEdificio, pFoldertemp, pstit.StatoImpianto)
 
                     If pstit.isSolareFotovoltaico Then
@@ -382,7 +382,7 @@ Partial Public Class ctrTabConfronta
                         pProgettoCorrente.InterventiProgetto.InstallazioneSolareTermico_Costo += pstit.CostoOutput
 
                     End If
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Valvole
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                     ' Only the file name from fileValvoleRegolazione is kept, and it is looked up
                     ' in ClGlobal.folderTemp. If that file is missing, no valve is applied and no
                     ' flag is set.
@@ -416,7 +416,7 @@ Partial Public Class ctrTabConfronta
                         pProgettoCorrente.InterventiProgetto.SostituzioneImpianto = True
                         pProgettoCorrente.InterventiProgetto.InstallazioneTermoregolazione = True
                     End If
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Diagnosi_Ventilazione
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
 
                     pProgettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False
 
@@ -492,14 +492,14 @@ Partial Public Class ctrTabConfronta
 
                     End If
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Rinverdimento
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                     RinverdimentoZonaRiscaldata = True
                     If dati_Scheduling Is Nothing Then dati_Scheduling = New Dictionary(Of String, Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016)
                     ' Continue For moves to the next replacement, so only the first scheduling per
                     ' zone GUID is kept.
                     If dati_Scheduling.ContainsKey(pstit.GUIDZONA) Then Continue For
                     dati_Scheduling.Add(pstit.GUIDZONA, pstit.inEN_ISO_DIS_52016.Clone)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Terminali
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                     'eredita il terminale dell'intervento. lo gestisce ctrTabConfronta split3. 
                     If Not String.IsNullOrEmpty(pstit.GUIDSI_H_DaSostituire) Then
                         ' The heating and cooling circulation pumps receive the same auxiliary
@@ -509,14 +509,14 @@ Partial Public Class ctrTabConfronta
                     If Not String.IsNullOrEmpty(pstit.GUIDSI_C_DaSostituire) Then
                         Certificazione.Scenari.ApplicoSostituzioni_PompeCirc(pEdificio, pstit.GUIDSI_C_DaSostituire, pstit.Ausiliari_Funzionamento, pstit.Ausiliari_Potenza)
                     End If
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Monitoraggio
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                     'finto calcolo
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.DispositiviSchermantiTraspMobili, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SchermaturaMobile
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                     'intervento singolo
                     pProgettoCorrente.InterventiProgetto.SchermatureMobili = True
                     pProgettoCorrente.InterventiProgetto.SchermatureMobili_Costo += pstit.CostoOutput
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.cal_UTA
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                     Dim UTA As cl_UTA
 
                     ' The old air unit is searched only among the active units of STATODIFATTO. If
@@ -527,7 +527,7 @@ Partial Public Class ctrTabConfronta
                         Certificazione.Scenari.ApplicoSostituzioni_HoSostituitoUTA(pEdificio, pstit.GUIDCentraleDaSostuire, pstit.GUIDCentraleNuova)
                         pEdificio.UTA.Remove(UTA)
                     End If
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUISCE_BACS
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                     pProgettoCorrente.BACS = pstit.BACS
                     pProgettoCorrente.EdificioNonDotatoDiSistemi_BACS = False
 
@@ -536,10 +536,10 @@ Partial Public Class ctrTabConfronta
                     pProgettoCorrente.InterventiProgetto.BACS_NonMite += pstit.CostoIntervento.CostoNonMiTE
                     pProgettoCorrente.InterventiProgetto.BACS_IVA += pstit.CostoIntervento.IVA
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SistemiInerzia, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.cal_ZonaConfinante
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
                     'non implementato
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Colonnine
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
 
                     pProgettoCorrente.InterventiProgetto.Colonnine = True
                     pProgettoCorrente.InterventiProgetto.Colonnine_Costo += pstit.CostoIntervento.CostoMiTE
@@ -548,7 +548,7 @@ Partial Public Class ctrTabConfronta
 
                     pProgettoCorrente.InterventiProgetto.NumeroColonnine += pstit.NumeroColonnine
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BarriereArchitettoniche
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                     pProgettoCorrente.InterventiProgetto.BarriereArchitettoniche = True
 
                     pProgettoCorrente.InterventiProgetto.BarriereArchitettoniche_Costo += pstit.CostoIntervento.CostoMiTE
@@ -705,7 +705,7 @@ Partial Public Class ctrTabConfronta
             ' The loop runs backwards so that RemoveAt does not shift the items still to be
             ' checked. The plant's file is deleted before the entry is removed.
             For npr As Integer = pEdificio.SolariTermici.Count - 1 To 0 Step -1
-                If pEdificio.SolariTermici(npr).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.STATOROFFA Then
+                If pEdificio.SolariTermici(npr).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Esistente Then
                     Dim pathxml As String = pEdificio.SolariTermici(npr).nomeFileSlrX(pFoldertemp)
                     If IO.File.Exists(pathxml) Then
                         IO.File.Delete(pathxml)
@@ -717,7 +717,7 @@ Partial Public Class ctrTabConfronta
 
         If pEdificio.SolariFotovoltaici.Count > 0 Then
             For npr As Integer = pEdificio.SolariFotovoltaici.Count - 1 To 0 Step -1
-                If pEdificio.SolariFotovoltaici(npr).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.STATOROFFA Then
+                If pEdificio.SolariFotovoltaici(npr).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.Esistente Then
                     Dim pathxml As String = pEdificio.SolariFotovoltaici(npr).nomeFileSlrY(pFoldertemp)
                     If IO.File.Exists(pathxml) Then
                         IO.File.Delete(pathxml)
@@ -779,7 +779,7 @@ Partial Public Class ctrTabConfronta
 
                 pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali = False
                 pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25Orizzontali_Costo = 0
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.OpacheConPiu25SuCoibentaPerc
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
             Else
                 pProgettoCorrente.InterventiProgetto.IsolamentoOpacheMeno25 = True
 
@@ -788,17 +788,17 @@ Partial Public Class ctrTabConfronta
 
                 pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Orizzontali = False
                 pProgettoCorrente.InterventiProgetto.IsolamentoOpachePiu25Orizzontali_Costo = 0
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.OpacheConMenoDi25SuCoibentaPerc
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
             End If
         Else
             If scenarioDaApplicare.HaSostituzioneDiGeneratore Then
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Generatore_Cond
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
             End If
 
         End If
 
-        If scenarioDaApplicare.TipoDiIntervento = Scenario.E_TIPO_REN.TETTO_FREDDO Then
-            pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.TettoFreddo
+        If scenarioDaApplicare.TipoDiIntervento = Scenario.E_TIPO_REN.REN1 Then
+            pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
         End If
 
         'luglio 2024
@@ -808,9 +808,9 @@ Partial Public Class ctrTabConfronta
         ' Window area is rebuilt from Dizio_Uso_Fin. Windows not found in the archive, or with
         ' verso LogOUT, are skipped.
         For Each fin In pProgettoCorrente.Dizio_Uso_Fin.Keys
-            ui = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente, fin)
+            ui = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, fin)
             If ui Is Nothing Then Continue For
-            If ui.versoEnum = ClGlobal.E_VERSO.LogOUT Then Continue For
+            If ui.versoEnum = ClGlobal.E_VERSO.NON_DEFINITO Then Continue For
 
             pProgettoCorrente.InterventiProgetto.AreaSerramenti += pProgettoCorrente.Dizio_Uso_Fin(fin)
         Next

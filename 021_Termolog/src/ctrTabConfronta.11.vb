@@ -93,22 +93,22 @@ Partial Public Class ctrTabConfronta
 
             For I As Integer = 0 To pScenarioSelezionatoDallUtente.Sostituzioni.Count - 1
                 Select Case pScenarioSelezionatoDallUtente.Sostituzioni(I).Tipo
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneTermico
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Scenario_ApplicaSost_Termico = True
                         Scenario_ApplicaSost_Sostituzione_Termico_Stato_Generatore.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).StatoGeneratori)
                         Scenario_ApplicaSost_Sostituzione_Termico_Stato_Impianto.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).StatoImpianto)
                         Scenario_ApplicaSost_Sostituzione_Termico_CodiceProgetto_Da_Sostituire.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).GUIDCentraleDaSostuire)
                         Scenario_ApplicaSost_Sostituzione_Termico_CodiceProgetto_nuovo_Generatore.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).GUIDCentraleNuova)
 
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneSolare
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                         If pScenarioSelezionatoDallUtente.Sostituzioni(I).isSolareTermico Then Scenario_ApplicaSost_Tipo_Solare_Termico = True
                         If pScenarioSelezionatoDallUtente.Sostituzioni(I).isSolareFotovoltaico Then Scenario_ApplicaSost_Tipo_Solare_Fotovoltaico = True
                         Scenario_ApplicaSost_Tipo_VMC_e_o_Solare_Generatore.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).StatoImpianto)
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneValvoleRegolazione
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                         Scenario_ApplicaSost_Tipo_VMC_e_o_Solare_FileXML_ValvoleRegolazione = System.IO.Path.Combine(ClGlobal.folderTemp, System.IO.Path.GetFileName(pScenarioSelezionatoDallUtente.Sostituzioni(I).fileValvoleRegolazione))
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneVMC
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                         Scenario_ApplicaSost_Tipo_ValvoleRegolazione = True
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneRelamping
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                         Scenario_ApplicaSost_Tipo_Relamping = True
                         Scenario_ApplicaSost_Tipo_Relamping_Esterno = pScenarioSelezionatoDallUtente.Sostituzioni(I).Relamping_Esterno
                         Scenario_ApplicaSost_Tipo_Relamping_Efficienza_Dopo_Esterno = pScenarioSelezionatoDallUtente.Sostituzioni(I).Relamping_Esterno_Efficienza_Dopo
@@ -119,7 +119,7 @@ Partial Public Class ctrTabConfronta
                         Scenario_ApplicaSost_Tipo_Relamping_Interno = pScenarioSelezionatoDallUtente.Sostituzioni(I).Relamping_Interno
                         Scenario_ApplicaSost_Tipo_Relamping_Efficienza_Dopo_Interno = pScenarioSelezionatoDallUtente.Sostituzioni(I).Relamping_Interno_Efficienza_Dopo
                         Scenario_ApplicaSost_Tipo_Relamping_Efficienza_Prima_Interno = pScenarioSelezionatoDallUtente.Sostituzioni(I).Relamping_Interno_Efficienza_Prima
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzionePompeRicircolo
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         Scenario_ApplicaSost_Sostituzione_Pompe = True
                         ' A heating and a cooling circuit from the same substitution go in as
                         ' separate entries. If a GUID is already present, Add raises, the error is
@@ -131,9 +131,9 @@ Partial Public Class ctrTabConfronta
                             Scenario_ApplicaSost_Sostituzione_Pompe_Tuple.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).GUIDSI_C_DaSostituire, New Tuple(Of Integer, Double)(pScenarioSelezionatoDallUtente.Sostituzioni(I).Ausiliari_Funzionamento, pScenarioSelezionatoDallUtente.Sostituzioni(I).Ausiliari_Potenza))
                         End If
 
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneSolarePellicola
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                         If Scenario_ApplicaSost_Solare_Pellicole_List Is Nothing Then Scenario_ApplicaSost_Solare_Pellicole_List = New Dictionary(Of String, Archivi.Certificazione.ApplicazionePellicola)
-                        If pScenarioSelezionatoDallUtente.Sostituzioni(I).EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Invariato Then
+                        If pScenarioSelezionatoDallUtente.Sostituzioni(I).EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             ' An Invariato extent is stored under the empty key; otherwise each
                             ' element in Estensione gets its own key. ContainsKey keeps the first
                             ' substitution per key, and later ones are ignored.
@@ -143,19 +143,19 @@ Partial Public Class ctrTabConfronta
                                 If Not Scenario_ApplicaSost_Solare_Pellicole_List.ContainsKey(myPellicola) Then Scenario_ApplicaSost_Solare_Pellicole_List.Add(myPellicola, pScenarioSelezionatoDallUtente.Sostituzioni(I).Pellicola)
                             Next
                         End If
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneSchermatura
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                         If Scenario_ApplicaSost_Schermatura_List Is Nothing Then Scenario_ApplicaSost_Schermatura_List = New Dictionary(Of String, Archivi.Certificazione.SostituzioneSchermatura)
 
-                        If pScenarioSelezionatoDallUtente.Sostituzioni(I).EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Invariato Then
+                        If pScenarioSelezionatoDallUtente.Sostituzioni(I).EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             If Not Scenario_ApplicaSost_Schermatura_List.ContainsKey("") Then Scenario_ApplicaSost_Schermatura_List.Add("", pScenarioSelezionatoDallUtente.Sostituzioni(I).Schermatura)
                         Else
                             For Each myPellicola As String In pScenarioSelezionatoDallUtente.Sostituzioni(I).Estensione
                                 If Not Scenario_ApplicaSost_Schermatura_List.ContainsKey(myPellicola) Then Scenario_ApplicaSost_Schermatura_List.Add(myPellicola, pScenarioSelezionatoDallUtente.Sostituzioni(I).Schermatura)
                             Next
                         End If
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneChiusura
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                         If Scenario_ApplicaSost_Chiusura_List Is Nothing Then Scenario_ApplicaSost_Chiusura_List = New Dictionary(Of String, Archivi.Certificazione.SostituzioneChiusura)
-                        If pScenarioSelezionatoDallUtente.Sostituzioni(I).EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Invariato Then
+                        If pScenarioSelezionatoDallUtente.Sostituzioni(I).EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             If Not Scenario_ApplicaSost_Chiusura_List.ContainsKey("") Then Scenario_ApplicaSost_Chiusura_List.Add("", pScenarioSelezionatoDallUtente.Sostituzioni(I).Chiusura)
                         Else
                             For Each myPellicola As String In pScenarioSelezionatoDallUtente.Sostituzioni(I).Estensione
@@ -163,8 +163,8 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzionePannelliPV
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         Scenario_ApplicaSost_Sostituzione_UTA = True
                         ' Deduplicated by the plant to replace; both lists are added together so
                         ' their indexes stay aligned.
@@ -172,7 +172,7 @@ Partial Public Class ctrTabConfronta
                             Scenario_ApplicaSost_Sostituzione_UTA_CodiceProgettoImpianto.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).GUIDCentraleDaSostuire)
                             Scenario_ApplicaSost_Sostituzione_UTA_CodiceProgettoImpianto_nuovo_Generatore.Add(pScenarioSelezionatoDallUtente.Sostituzioni(I).GUIDCentraleNuova)
                         End If
-                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ZNR
+                    Case TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                         If Scenario_ApplicaSost_ZNR_List Is Nothing Then Scenario_ApplicaSost_ZNR_List = New Dictionary(Of Integer, Tuple(Of Double, Double))
                         If pScenarioSelezionatoDallUtente.Sostituzioni(I).BtrxZNR IsNot Nothing AndAlso pScenarioSelezionatoDallUtente.Sostituzioni(I).BtrxZNR.Count > 0 Then
                             For Each myBtrx In pScenarioSelezionatoDallUtente.Sostituzioni(I).BtrxZNR

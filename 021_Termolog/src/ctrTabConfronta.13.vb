@@ -64,7 +64,7 @@ Partial Public Class ctrTabConfronta
         ' A null or empty path stops here, before anything is extracted or deleted.
         If String.IsNullOrEmpty(sost.FileProgetto) Then
             Dim errore As New clErrore
-            errore.Categoria = clErrore.E_CATEGORIA.Altro
+            errore.Categoria = clErrore.E_CATEGORIA.ERRORE
             errore.Descrizione = "Nessun file di progetto selezionato"
             errore.Grave = True
             errore.ErroreDiCalcolo = True
@@ -75,7 +75,7 @@ Partial Public Class ctrTabConfronta
         Else
             If Not File.Exists(sost.FileProgetto) Then
                 Dim errore As New clErrore
-                errore.Categoria = clErrore.E_CATEGORIA.Altro
+                errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                 errore.Descrizione = "Non trovo file di progetto selezionato"
                 errore.Grave = True
                 errore.ErroreDiCalcolo = True
@@ -103,7 +103,7 @@ Partial Public Class ctrTabConfronta
         ' Rejected before any file in pFoldertemp is deleted or overwritten.
         If Prog.SuperBonus = False Then
             Dim errore As New clErrore
-            errore.Categoria = clErrore.E_CATEGORIA.Altro
+            errore.Categoria = clErrore.E_CATEGORIA.ERRORE
             errore.Descrizione = "Il progetto selezionato non è in modalità superbonus"
             errore.Grave = True
             errore.ErroreDiCalcolo = True
@@ -197,7 +197,7 @@ Partial Public Class ctrTabConfronta
         ' Missing results mean the project was saved without being calculated.
         If Not File.Exists(pFilepath) Then
             Dim errore As New clErrore
-            errore.Categoria = clErrore.E_CATEGORIA.Altro
+            errore.Categoria = clErrore.E_CATEGORIA.ERRORE
             errore.Descrizione = "Non trovo i risultati del calcolo per il file selezionato"
             errore.Grave = True
             errore.ErroreDiCalcolo = True
@@ -286,7 +286,7 @@ Partial Public Class ctrTabConfronta
         ZipSystem.DecomprimiSingoloFile(sost.FileProgetto, Termolog.Strumenti.Programma.Folder_Temp2, NomeFile, True)
         If Not File.Exists(pFilepath) Then
             Dim errore As New clErrore
-            errore.Categoria = clErrore.E_CATEGORIA.Altro
+            errore.Categoria = clErrore.E_CATEGORIA.ERRORE
             errore.Descrizione = "Non trovo i risultati del calcolo per il file selezionato"
             errore.Grave = True
             errore.ErroreDiCalcolo = True
@@ -324,7 +324,7 @@ Partial Public Class ctrTabConfronta
             ZipSystem.DecomprimiSingoloFile(sost.FileProgetto, Termolog.Strumenti.Programma.Folder_Temp2, NomeFile, True)
             If Not File.Exists(pFilepath) Then
                 Dim errore As New clErrore
-                errore.Categoria = clErrore.E_CATEGORIA.Altro
+                errore.Categoria = clErrore.E_CATEGORIA.ERRORE
                 errore.Descrizione = "Non trovo l'APE convenevlarix. Riapri il file di progetto e generalo nel menu 'Stampa'"
                 errore.Grave = True
                 errore.ErroreDiCalcolo = True
@@ -361,7 +361,7 @@ Partial Public Class ctrTabConfronta
         ZipSystem.DecomprimiSingoloFile(sost.FileProgetto, Termolog.Strumenti.Programma.Folder_Temp2, NomeFile, True)
         If Not File.Exists(pFilepath) Then
             Dim errore As New clErrore
-            errore.Categoria = clErrore.E_CATEGORIA.Altro
+            errore.Categoria = clErrore.E_CATEGORIA.ERRORE
             errore.Descrizione = "Non trovo la Legge 10. Riapri il file di progetto e generala nel menu 'Stampa'"
             errore.Grave = True
             errore.ErroreDiCalcolo = True

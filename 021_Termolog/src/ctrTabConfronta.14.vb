@@ -74,7 +74,7 @@ Partial Public Class ctrTabConfronta
 
         '''''''''''''''''''''
         'PER OGNI SOSTITUZIONE
-        If QuestoEilCalcolo_ScenarioMIGLIORATO AndAlso Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.AnalisiEsterna Then
+        If QuestoEilCalcolo_ScenarioMIGLIORATO AndAlso Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then
             ' An external analysis applies no substitutions, so there is nothing to restore and
             ' the method returns here.
             Calcola_ProgettoEsterno(Progressobar, lblInfo, Scenario)
@@ -120,7 +120,7 @@ Partial Public Class ctrTabConfronta
         If QuestoEilCalcolo_ScenarioMIGLIORATO = True Then
             For indice As Integer = 0 To pScenarioSelezionatoDallUtente.Sostituzioni.Count - 1
                 Select Case pScenarioSelezionatoDallUtente.Sostituzioni(indice).Tipo
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_sostituito_generatori
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
 
                         'PER OGNI GNERATORE VIENE SPECIFICATO SE E' UNA CENTRALE TERMICA
                         'che si trova o meno su un UTA o impianto
@@ -162,7 +162,7 @@ Partial Public Class ctrTabConfronta
                         End If
 
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_installato_termico
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                         If pScenarioSelezionatoDallUtente.Sostituzioni(indice).isSolareTermico Then
                             SostuituitoSolareTermico = True
                         End If
@@ -171,19 +171,19 @@ Partial Public Class ctrTabConfronta
                         End If
                         SostituitoImpiantoSI_NO.Add(pScenarioSelezionatoDallUtente.Sostituzioni(indice).StatoImpianto)
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_regolato_valvole
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                         'la prima volta in item10 genera il file della miglioria del sistema di emisisone 
                         'in merito l'installazione di valvole termostatiche
                         FileValvoleRegolazione = Path.Combine(Archivi.ClGlobal.folderTemp, Path.GetFileName(pScenarioSelezionatoDallUtente.Sostituzioni(indice).fileValvoleRegolazione))
 
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_installato_ventilazione_meccanica
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                         SostituitoSistemaVentilazione = True
                         ' Keeps the project's previous ventilation flag; it is overwritten below
                         ' and written back during restore.
                         SostituitoSistemaVentilazione_Ex = pProgettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_relampato
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                         VoglioInstallareRelamping = True
 
                         ' With several relamping substitutions the last one's values win.
@@ -198,7 +198,7 @@ Partial Public Class ctrTabConfronta
                         Relamping_Interno_Efficienza_Dopo = pScenarioSelezionatoDallUtente.Sostituzioni(indice).Relamping_Interno_Efficienza_Dopo
                         Relamping_Interno_Efficienza_Prima = pScenarioSelezionatoDallUtente.Sostituzioni(indice).Relamping_Interno_Efficienza_Prima
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_sostituito_POMPE_Circolazione
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         SostituitoPompeImpianto = True
                         If Not String.IsNullOrEmpty(pScenarioSelezionatoDallUtente.Sostituzioni(indice).GUIDSI_H_DaSostituire) Then
                             ' Dictionary.Add raises on a key already present, and under the error
@@ -212,7 +212,7 @@ Partial Public Class ctrTabConfronta
                             SostituitoPompe.Add(pScenarioSelezionatoDallUtente.Sostituzioni(indice).GUIDSI_C_DaSostituire, New Tuple(Of Integer, Double)(pScenarioSelezionatoDallUtente.Sostituzioni(indice).Ausiliari_Funzionamento, pScenarioSelezionatoDallUtente.Sostituzioni(indice).Ausiliari_Potenza))
                         End If
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_installato_pellicole_solari
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                         If SostituitoPellicoleSolari Is Nothing Then SostituitoPellicoleSolari = New Dictionary(Of String, ApplicazionePellicola)
                         ' Extent 0 is stored under one shared key for the whole scope named in the
                         ' comment; otherwise there is one entry per element listed in Estensione.
@@ -231,7 +231,7 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_istallato_schermo
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                         If SostituitoSchermature Is Nothing Then SostituitoSchermature = New Dictionary(Of String, SostituzioneSchermatura)
                         If pScenarioSelezionatoDallUtente.Sostituzioni(indice).EstensioneIntervento = 0 Then
                             If Not SostituitoSchermature.ContainsKey("") Then
@@ -245,7 +245,7 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_sostituito_INFISSI
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                         If SostituitoChiusure Is Nothing Then SostituitoChiusure = New Dictionary(Of String, SostituzioneChiusura)
                         If pScenarioSelezionatoDallUtente.Sostituzioni(indice).EstensioneIntervento = 0 Then
                             If Not SostituitoChiusure.ContainsKey("") Then
@@ -259,10 +259,10 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_sostituito_Sistema_Contabilizzazione
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                         SostituitoSistemaDiContabilizzazione = True
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_sostituito_UTA
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         SostituitoUTA = True
 
                         ' A handling unit already listed is skipped. Old and new GUIDs are added
@@ -273,14 +273,14 @@ Partial Public Class ctrTabConfronta
                             GUIDCentraleTermica_UTA_Nuova.Add(pScenarioSelezionatoDallUtente.Sostituzioni(indice).GUIDCentraleNuova)
                         End If
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.ha_installato_sistema_building_automation
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                         BACS = pScenarioSelezionatoDallUtente.Sostituzioni(indice).BACS
                         ' Keeps the previous BACS flag for the restore step.
                         EdificioNonDotatoDiSistemi_BACS_Ex = pProgettoCorrente.EdificioNonDotatoDiSistemi_BACS
                     ' These substitution types need no action in this method.
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.EliminatoGeneratore
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.AzzeramentoEmissioneGenerazione
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.Calcola_H_OUT_btr_x
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                         If Sostituitobtrx Is Nothing Then Sostituitobtrx = New Dictionary(Of Integer, Tuple(Of Double, Double))
                         If pScenarioSelezionatoDallUtente.Sostituzioni(indice).BtrxZNR IsNot Nothing Then
                             If pScenarioSelezionatoDallUtente.Sostituzioni(indice).BtrxZNR.Count > 0 Then
@@ -397,7 +397,7 @@ Partial Public Class ctrTabConfronta
         cl11300_2016 = New cl11300_2017(GUID_Selezionata, _
                                 pEdificio, _
                                 Archivi.ClGlobal.prog, _
-                                pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.RisultatiEnergetici, _
+                                pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, _
                                 OBmigliorato, _
                                 OBtipico, _
                                 IIf(QuestoEilCalcolo_ScenarioMIGLIORATO, True, False))
@@ -458,7 +458,7 @@ Partial Public Class ctrTabConfronta
         cl11300_2016 = New cl11300_2017(GUID_Selezionata, _
                                 pEdificio, _
                                 Archivi.ClGlobal.prog, _
-                                pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.RisultatiPrimario, _
+                                pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, _
                                 OBmigliorato, _
                                 OBtipico, _
                                 IIf(QuestoEilCalcolo_ScenarioMIGLIORATO, True, False))
@@ -508,7 +508,7 @@ Partial Public Class ctrTabConfronta
             cl11300_2016 = New cl11300_2017(GUID_Selezionata, _
                                 pEdificio, _
                                 Archivi.ClGlobal.prog, _
-                                pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.SpaziDatiFabbisogniFrazione, _
+                                pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, _
                                 OBmigliorato, _
                                 OBtipico, _
                                 IIf(QuestoEilCalcolo_ScenarioMIGLIORATO, True, False))
@@ -555,7 +555,7 @@ Partial Public Class ctrTabConfronta
         ' Extra primary pass with the Trento flag. The climate data for the project's municipality
         ' are reloaded after it, so later steps use them.
         If pProgettoCorrente.IsTrento Then  'si rifà a 6500 IT per gli impianti solari  e fotovoltaico
-            cl11300_2016 = New cl11300_2017(GUID_Selezionata, pEdificio, Archivi.ClGlobal.prog, pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.RisultatiPrimario, OBmigliorato, OBtipico, IIf(QuestoEilCalcolo_ScenarioMIGLIORATO, True, False))
+            cl11300_2016 = New cl11300_2017(GUID_Selezionata, pEdificio, Archivi.ClGlobal.prog, pFoldertemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, OBmigliorato, OBtipico, IIf(QuestoEilCalcolo_ScenarioMIGLIORATO, True, False))
             If QuestoEilCalcolo_ScenarioMIGLIORATO Then
                 cl11300_2016.GUID_SCENARIO_2013 = pGUID_SCENARIO_2013
                 cl11300_2016.StoCalcolandoScenario_Migliorato = True

@@ -37,11 +37,11 @@ Partial Public Class ctrTabConfronta
         '       - inserendo GUID di 2010101010 ci riconduco al file XML con nome egale al nome della Certificazione
         '       -inserendo GUID di uno scenario ci riconduco al file XML con nome pari al nome dello scenario
 
-        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, True, False, guidScenario, ClGlobal.E_COSA_CALCOLO.INVERNO, False)
+        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, True, False, guidScenario, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
 
 
 
-        file2 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.INVERNO, False)
+        file2 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         Dim SDF_1 As String = Path.Combine(ClGlobal.folderTemp, "SDF1.xml")
 
         ' File.Move throws if the target already exists, so a leftover SDF1.xml from an earlier
@@ -62,8 +62,8 @@ Partial Public Class ctrTabConfronta
         End If
 
 
-        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, True, False, guidScenario, ClGlobal.E_COSA_CALCOLO.ESTATE, False)
-        file2 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.ESTATE, False)
+        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, True, False, guidScenario, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
+        file2 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
 
         Dim SDF_2 = Path.Combine(ClGlobal.folderTemp, "SDF2.xml")
 
@@ -80,8 +80,8 @@ Partial Public Class ctrTabConfronta
         End If
 
 
-        file3 = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(ClGlobal.E_COSA_CALCOLO.INVERNO, ClGlobal.folderTemp, False, False, True, False, guidScenario, False)
-        file4 = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(ClGlobal.E_COSA_CALCOLO.INVERNO, ClGlobal.folderTemp, False, False, False, False, "", False)
+        file3 = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.folderTemp, False, False, True, False, guidScenario, False)
+        file4 = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.folderTemp, False, False, False, False, "", False)
 
         Dim SDF_3 = Path.Combine(ClGlobal.folderTemp, "SDF3.xml")
 
@@ -121,7 +121,7 @@ Partial Public Class ctrTabConfronta
         '       - inserendo GUID di 2010101010 ci riconduco al file XML con nome egale al nome della Certificazione
         '       -inserendo GUID di uno scenario ci riconduco al file XML con nome pari al nome dello scenario
 
-        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.INVERNO, False)
+        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
 
         Dim SDF_1 As String = Path.Combine(ClGlobal.folderTemp, "SDF1.xml")
 
@@ -138,7 +138,7 @@ Partial Public Class ctrTabConfronta
         End If
 
 
-        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.ESTATE, False)
+        file1 = TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         Dim SDF_2 As String = Path.Combine(ClGlobal.folderTemp, "SDF2.xml")
 
         If System.IO.File.Exists(file1) Then
@@ -149,7 +149,7 @@ Partial Public Class ctrTabConfronta
             System.IO.File.Move(SDF_2, file1)
         End If
 
-        file3 = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(ClGlobal.E_COSA_CALCOLO.INVERNO, ClGlobal.folderTemp, False, False, False, False, "", False)
+        file3 = clSalvataggio_DettagliImpianto_2013.RecuperaNomeXML(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.folderTemp, False, False, False, False, "", False)
 
         Dim SDF_3 As String = Path.Combine(ClGlobal.folderTemp, "SDF3.xml")
 
@@ -202,8 +202,8 @@ Partial Public Class ctrTabConfronta
         ' recalculated.
         If pProgettoCorrente.IsLombardia Then
             GUID_SCENARIO = CENED20.ClCENED_Plus_2_0.GetLastGUID()
-            System.IO.File.Copy(TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, GUID_SCENARIO, False, False, False, Diagnosi, "", ClGlobal.E_COSA_CALCOLO.INVERNO, False),
-                                TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, GUID_SCENARIO, False, False, False, Diagnosi, Scenario.GUID, ClGlobal.E_COSA_CALCOLO.INVERNO, False), True)
+            System.IO.File.Copy(TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, GUID_SCENARIO, False, False, False, Diagnosi, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False),
+                                TERMOLOG.Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, GUID_SCENARIO, False, False, False, Diagnosi, Scenario.GUID, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False), True)
             System.IO.File.Copy(CENED20.ClCENED_Plus_2_0.FileXML_RELCALCOLO("SDF_" & GUID_SCENARIO), CENED20.ClCENED_Plus_2_0.FileXML_RELCALCOLO(GUID_SCENARIO), True)
 
             ' The last argument is True only when that GUID is not the building's own.

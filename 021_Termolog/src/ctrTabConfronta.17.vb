@@ -35,26 +35,26 @@ Partial Public Class ctrTabConfronta
                 pScenarioSelezionatoDallUtente.CalcolatoInSuperBonus = True
                 Scenari_SistemaIconcine()
                 ' With no intervention type, the Legge90 fields below keep their previous values.
-                If pScenarioSelezionatoDallUtente.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.NessunValore Then
+                If pScenarioSelezionatoDallUtente.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO Then
                     Exit Sub
                 End If
 
                 ' The default is FrontemeTerzo. Replacing opaque parts or windows on more than 25%
                 ' of the surface gives Robusta, and exactly 25% gives MediaPerc. Otherwise, a
                 ' generator replacement alone gives SoloGeneratore.
-                .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.FrontemeTerzo
+                .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.Sostituzione_infissi
                 .boolIntervento_Coinvolge_Impianto = False
                 .boolSostituzione_Generatore = pScenarioSelezionatoDallUtente.HaSostituzioneDiGeneratore()
 
                 If pScenarioSelezionatoDallUtente.HaSostituzioneDiOpache(True) OrElse pScenarioSelezionatoDallUtente.HaSostituzioneDiSerramenti() Then
                     If pScenarioSelezionatoDallUtente.ValutazioneDetrazioni.DatiInput.InterventoSuperficiePerc > 25 Then
-                        .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.Robusta
+                        .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                     Else
-                        .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.MediaPerc
+                        .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                     End If
                 Else
                     If pScenarioSelezionatoDallUtente.HaSostituzioneDiGeneratore() Then
-                        .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.SoloGeneratore
+                        .TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
                     End If
                 End If
 
@@ -255,7 +255,7 @@ Partial Public Class ctrTabConfronta
         If Id >= 0 Then
             ' All scenarios are saved before printing from the 15459 template.
             Scenari_Salva(True)
-            Using frm As New FrmStampaAutomatica(pProgettoCorrente, pEdificio, pFoldertemp, "", Archivi.ClGlobal.E_COSA_STAMPO.SemplicementeRispetta, False, IO.Path.Combine(Strumenti.Programma.Folder_Templates, "15459_Modello.txt"), Nothing)
+            Using frm As New FrmStampaAutomatica(pProgettoCorrente, pEdificio, pFoldertemp, "", Archivi.ClGlobal.E_COSA_STAMPO.MODELLO2_15459, False, IO.Path.Combine(Strumenti.Programma.Folder_Templates, "15459_Modello.txt"), Nothing)
                 frm.Scenario = pScenari(Id)
 
                 frm.ShowDialog()

@@ -88,7 +88,7 @@ Partial Public Class ctrTabConfronta
         If QuestoEilCalcolo_ScenarioMIGLIORATO Then
             For Each LaSostit As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
                 Select Case LaSostit.Tipo
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.e_vecchio_generatoreNuovoGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         HoSostituitoGeneratori = True
 
 
@@ -129,21 +129,21 @@ Partial Public Class ctrTabConfronta
 
                     ' Each solar thermal replacement adds one entry, including repeats for the
                     ' same plant, and each entry is applied and restored separately.
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installa_Component_Solare_Termico
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                         'Non verificvfo l'esistenza ma in ogni caso do 
                         HoSolareTermico = True
                         ListaImpiantoPrima.Add(LaSostit.StatoImpianto)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Nuova_Valvola
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                         ' Only the file name is kept and it is looked for in the temp folder. With
                         ' several valve replacements, the last one sets the file.
                         fileValvoleRegolazione = IO.Path.Combine(ClGlobal.folderTemp,
                                                                  IO.Path.GetFileName(
                                                                      LaSostit.fileValvoleRegolazione))
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_HoVentilazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                         HoVentilazioneMeccanica = True
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.HoRelamping
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                         HoRelamping = True
 
                         ' With several relamping replacements, the last one's values overwrite the
@@ -159,12 +159,12 @@ Partial Public Class ctrTabConfronta
                         Relamping_Interno_Efficienza_Dopo = LaSostit.Relamping_Interno_Efficienza_Dopo
                         Relamping_Interno_Efficienza_Prima = LaSostit.Relamping_Interno_Efficienza_Prima
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installa_Vetro
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                         ' Glass replacement makes the hourly calculation load a per-scenario
                         ' scheduling file instead of the global scheduling.
                         Hoschedulinganalitico = True
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.HoPompaCircolazione_SostituitaPompaDiCircolazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         Hopompecircazioneanalitico = True
 
                         If Not String.IsNullOrEmpty(LaSostit.GUIDSI_H_DaSostituire) Then
@@ -181,14 +181,14 @@ Partial Public Class ctrTabConfronta
                                                                              LaSostit.Ausiliari_Potenza))
                         End If
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PellicoleSolari
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                         If PellicoleDaApplicare Is Nothing Then _
                             PellicoleDaApplicare = New Dictionary(Of String, Archivi.Certificazione.ApplicazionePellicola)
 
                         ' A replacement that covers every element is stored under the key ""
                         ' instead of an element id. For each key, only the first replacement found
                         ' is kept.
-                        If LaSostit.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.TUTTA Then
+                        If LaSostit.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             If Not PellicoleDaApplicare.ContainsKey("") Then PellicoleDaApplicare.Add("", LaSostit.Pellicola)
                         Else
                             For Each idElenco In LaSostit.Estensione
@@ -197,11 +197,11 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Schermatura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                         If SchermatureDaApplicare Is Nothing Then _
                             SchermatureDaApplicare = New Dictionary(Of String, Archivi.Certificazione.SostituzioneSchermatura)
 
-                        If LaSostit.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.TUTTA Then
+                        If LaSostit.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             If Not SchermatureDaApplicare.ContainsKey("") Then SchermatureDaApplicare.Add("", LaSostit.Schermatura)
                         Else
                             For Each idElenco In LaSostit.Estensione
@@ -210,11 +210,11 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SistemechiusuraApertura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                         If ChiusureDaApplicare Is Nothing Then _
                             ChiusureDaApplicare = New Dictionary(Of String, Archivi.Certificazione.SostituzioneChiusura)
 
-                        If LaSostit.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.TUTTA Then
+                        If LaSostit.EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             If Not ChiusureDaApplicare.ContainsKey("") Then ChiusureDaApplicare.Add("", LaSostit.Chiusura)
                         Else
                             For Each idElenco In LaSostit.Estensione
@@ -223,10 +223,10 @@ Partial Public Class ctrTabConfronta
                             Next
                         End If
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Equalizzazione_IdraulicaNoValvole
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                         HoContabilizzazione = True
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.HoSostituitoUTA
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         HoSostituitoUTA = True
 
                         ' UTA pairs are added to both lists together, and only when the old GUID
@@ -236,7 +236,7 @@ Partial Public Class ctrTabConfronta
                             listaID_UTADaSostituire_UTA_CENTRALE_Nuova.Add(LaSostit.GUIDCentraleNuova)
                         End If
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneBACS
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                         ' With several BACS replacements the last one is used. The project's
                         ' not-equipped flag is saved here, before it is changed, so the restore
                         ' block can put it back.
@@ -245,11 +245,11 @@ Partial Public Class ctrTabConfronta
 
                     ' These replacement types carry nothing to apply to the building data before
                     ' the calculation.
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_Rinnovo_Contratto
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.Audit_su_involucro
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.sostituzione_GruppoFrigo
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
 
-                    Case Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_Finestra
+                    Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
 
                         If CopertureCariche Is Nothing Then _
                             CopertureCariche = New Dictionary(Of Integer, Tuple(Of Double, Double))
@@ -349,8 +349,8 @@ Partial Public Class ctrTabConfronta
         'Vado ad aggiornare l'involocro e pongo MostraMessaggi a False
         involucroOrario =
             New clInvolucro_2017(ClGlobal.edificio, ClGlobal.prog, pFoldertemp, GUID_Selezionata,
-                                 ClGlobal.E_QUANTO_CALCOLO.SEMPLICE, ClGlobal.E_COSA_CALCOLO.ESISTENTE,
-                                 ClGlobal.E_COME_CALCOLO_INVOLUCRO.REALE_ORARIA)
+                                 ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO,
+                                 ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
         ' The progress bar and label passed in are shared by the envelope, the hourly engine and
         ' the plant calculation.
         involucroOrario.MostraStato = True
@@ -386,8 +386,8 @@ Partial Public Class ctrTabConfronta
             If QuestoEilCalcolo_ScenarioMIGLIORATO Then
 
                 'Copertura impianto dal riferimento
-                mdRisultati11300.CopiaInvolucro_EffettivoRiferimento(ClGlobal.E_COSA_CALCOLO.ESISTENTE,
-                                                                   ClGlobal.E_QUANTO_CALCOLO.SEMPLICE, GUID_Selezionata,
+                mdRisultati11300.CopiaInvolucro_EffettivoRiferimento(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO,
+                                                                   ClGlobal.E_QUANTO_CALCOLO.Tutto, GUID_Selezionata,
                                                                    False,
                                                                    False,
                                                                    True,
@@ -396,7 +396,7 @@ Partial Public Class ctrTabConfronta
                                                                    False)
             Else
 
-                mdRisultati11300.CopiaInvolucro_EffettivoRiferimento(ClGlobal.E_COSA_CALCOLO.ESISTENTE)
+                mdRisultati11300.CopiaInvolucro_EffettivoRiferimento(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
             End If
 
@@ -406,9 +406,9 @@ Partial Public Class ctrTabConfronta
             ' the hourly pass.
             Dim InvolucroSemplificato As New clInvolucro_2017(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp,
                                                        GUID_Selezionata,
-                                          ClGlobal.E_QUANTO_CALCOLO.SEMPLICE,
-                                          ClGlobal.E_COSA_CALCOLO.ESISTENTE,
-                                          ClGlobal.E_COME_CALCOLO_INVOLUCRO.REALE_SEMPLICE)
+                                          ClGlobal.E_QUANTO_CALCOLO.Tutto,
+                                          ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO,
+                                          ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
 
             InvolucroSemplificato.MostraStato = True
             InvolucroSemplificato.progressBar = Progressobar
@@ -459,7 +459,7 @@ Partial Public Class ctrTabConfronta
             pEdificio,
             ClGlobal.prog,
             pFoldertemp,
-            ClGlobal.E_COSA_CALCOLO.ESISTENTE,
+            ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO,
             STATODIFATTO_ImpiantoTerm, STATODIFATTO_Involucro, If(QuestoEilCalcolo_ScenarioMIGLIORATO, True, False))
         If QuestoEilCalcolo_ScenarioMIGLIORATO Then
             PrestazioneClimatizzatore11300.GUID_SCENARIO_2013 = pGUID_SCENARIO_2013

@@ -206,9 +206,9 @@ Partial Public Class ctrTabConfronta
         ' The incentive calculation runs under NORMATIVA_2021, a first-level major-renovation
         ' intervention and no diagnosis. These project settings are saved above and put back at
         ' the end, with DecretoUltimoCalcolo kept equal to Decreto both times.
-        pProgettoCorrente.Decreto = clProgetto.eDECRETO.NORMATIVA_2021
+        pProgettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
         pProgettoCorrente.DecretoUltimoCalcolo = pProgettoCorrente.Decreto
-        pProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.INTERVENTO_RIQUALIFICAZIONE__RISTRUTTURAZIONE_RILEVANTE_DI_PRIMO_LIVELLO
+        pProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
         Me.Diagnosi = False
 
         ' Costo1 and Costo2 are saved because the calculation below can overwrite them. They are
@@ -302,7 +302,7 @@ Partial Public Class ctrTabConfronta
             End If
 
             Me.CtrRisultati_APE_Convenevlarix1.Visible = True
-            Me.CtrRisultati_APE_Convenevlarix1.New_Load(pScenarioSelezionatoDallUtente.GUID, pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.TIPO_CUSTOM)
+            Me.CtrRisultati_APE_Convenevlarix1.New_Load(pScenarioSelezionatoDallUtente.GUID, pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO)
         End If
 
     End Sub
@@ -370,7 +370,7 @@ Partial Public Class ctrTabConfronta
 
         PanelRisparmio_Errore.Visible = False
         Me.CtrRisultati_RisparmioEP1.Visible = True
-        Me.CtrRisultati_RisparmioEP1.New_Load(pScenarioSelezionatoDallUtente.GUID, pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.TIPO_CUSTOM)
+        Me.CtrRisultati_RisparmioEP1.New_Load(pScenarioSelezionatoDallUtente.GUID, pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO)
         Me.CtrRisultati_RisparmioSemplificato1.Visible = False
 
     End Sub
@@ -435,7 +435,7 @@ Partial Public Class ctrTabConfronta
             GUID_EDIFICIO = pScenari(indexScenario).Sostituzioni(indexSostituzione).GUID
             TestoSostituzione = pScenari(indexScenario).Sostituzioni(indexSostituzione).TestoSostituzione
         ElseIf indexSostituzione = -9999 And indexScenario >= 0 Then
-            If pScenari(indexScenario).TipoDiIntervento <> Scenario.E_TIPO_REN.TIPO_SERRAMENTI OrElse Not pScenari(indexScenario).TipoDiIntervento = Scenario.E_TIPO_REN.TIPO_PARETI Then
+            If pScenari(indexScenario).TipoDiIntervento <> Scenario.E_TIPO_REN.REN2 OrElse Not pScenari(indexScenario).TipoDiIntervento = Scenario.E_TIPO_REN.REN1 Then
                 GUID_EDIFICIO = pScenari(indexScenario).GUID
                 TestoSostituzione = pScenari(indexScenario).Descrizione
             End If
@@ -514,7 +514,7 @@ Partial Public Class ctrTabConfronta
     End Sub
 
     Private Sub CtrRisultatiConfronta1_NuovoScenario() Handles CtrRisultatiConfronta1.NuovoScenario
-        Me.Scenari_NuovoScenario(Scenario.E_TIPO_REN.TIPO_NESSUNO, Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNA)
+        Me.Scenari_NuovoScenario(Scenario.E_TIPO_REN.NONASSEGNATO, Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNO)
         CtrRisultatiConfronta1.HTML_CreaPrincipale(pScenari)
     End Sub
 

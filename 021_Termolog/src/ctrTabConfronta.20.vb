@@ -88,7 +88,7 @@ Partial Public Class ctrTabConfronta
     End Sub
 
     Private Sub NuovoScenarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NuovoScenarioToolStripMenuItem.Click
-        Scenari_NuovoScenario(Certificazione.Scenario.E_TIPO_REN.Nessuno, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Nessuna)
+        Scenari_NuovoScenario(Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNO)
     End Sub
 
     Private Sub ModificaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ModificaToolStripMenuItem.Click

@@ -75,7 +75,7 @@ Partial Public Class ctrTabConfronta
         ' The existing REN reference scenario is removed so it is not duplicated. Its GUID is
         ' kept.
         If pScenari.HaScenarioCollettivo Then
-            Dim scenarioRiferimento As Scenario = pScenari.GetScenarioPerTipologiaREN(Scenario.E_TIPO_REN.RENRiferimento)
+            Dim scenarioRiferimento As Scenario = pScenari.GetScenarioPerTipologiaREN(Scenario.E_TIPO_REN.COLLETTIVO)
             GuidEcoBonus = scenarioRiferimento.GUID
             pScenari.Remove(scenarioRiferimento)
         End If
@@ -134,10 +134,10 @@ Partial Public Class ctrTabConfronta
         ' The first invalid one makes the function return False, whether or not the user agrees to
         ' delete.
         Select Case scenario.TipoDiIntervento
-            Case Global.TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.RENRistrutturazione1Livello, Global.TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.RENRistrutturazione2Livello
+            Case Global.TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN1, Global.TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
                 For i As Integer = 0 To scenario.Sostituzioni.Count - 1
                     With scenario.Sostituzioni(i)
-                        If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Componente Then
+                        If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                             If (Not .SostituzioneValida) Then
                                 If chiedi Then
                                     Dim s As String = "La sostituzione [{0}] non è valida. Elimino l'intervento?"
@@ -164,12 +164,12 @@ Partial Public Class ctrTabConfronta
         newScenario.Scenari = pScenari
         ' With no choice made, interventoScelto is the enum's zero value. The reference and
         ' TermoDinamico types are never set on the dialog's scenario here.
-        If interventoScelto <> Nothing AndAlso interventoScelto <> Scenario.E_TIPO_REN.RENRiferimento AndAlso interventoScelto <> Scenario.E_TIPO_REN.TermoDinamico Then
+        If interventoScelto <> Nothing AndAlso interventoScelto <> Scenario.E_TIPO_REN.COLLETTIVO AndAlso interventoScelto <> Scenario.E_TIPO_REN.DINAMICO Then
             newScenario.Scenario.TipoDiIntervento = interventoScelto
             ' A custom scenario always gets a superbonus variant replacement, whatever Tipo was
             ' passed.
-            If (interventoScelto = Scenario.E_TIPO_REN.TermoPersonalizzato) Then
-                Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.varianteSuperbonus
+            If (interventoScelto = Scenario.E_TIPO_REN.PROGETTO) Then
+                Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
             End If
         End If
 
@@ -178,16 +178,16 @@ Partial Public Class ctrTabConfronta
         If Tipo <> -1 Then
             newScenario.Scenario.Sostituzioni.Add(New Sostituzione)
             newScenario.Scenario.Sostituzioni(0).Tipo = Tipo
-            If interventoScelto = Scenario.E_TIPO_REN.RENInvolucro Then
-                newScenario.Scenario.Sostituzioni(0).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.Opaco
+            If interventoScelto = Scenario.E_TIPO_REN.REN1 Then
+                newScenario.Scenario.Sostituzioni(0).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
             End If
-            If interventoScelto = Scenario.E_TIPO_REN.RENVolume Then
+            If interventoScelto = Scenario.E_TIPO_REN.REN2 Then
                 newScenario.Scenario.Sostituzioni(0).CambiaArea = True
             End If
         End If
         newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
         ' Variante is true only for a superbonus variant.
-        newScenario.Scenario.Variante = (Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.varianteSuperbonus)
+        newScenario.Scenario.Variante = (Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE)
         newScenario.chkScenarioScelto192_IncludiAPE90.Visible = False
         If newScenario.ShowDialog() = DialogResult.OK Then
             pScenari.Add(newScenario.Scenario)
@@ -205,7 +205,7 @@ Partial Public Class ctrTabConfronta
 
     Private Sub Scenari_NuovoProgetto(ByRef scenario As Scenario)
         On Error Resume Next
-        If scenario.TipoDiIntervento <> Global.TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.TermoPersonalizzato OrElse scenario.Sostituzioni.Count <> 1 Then Exit Sub
+        If scenario.TipoDiIntervento <> Global.TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO OrElse scenario.Sostituzioni.Count <> 1 Then Exit Sub
 
         ' Runs only for a custom scenario with exactly one replacement whose project file is "-"
         ' or starts with "Raccolta|". The project's Legge90 intervention type is saved here and
@@ -216,15 +216,15 @@ Partial Public Class ctrTabConfronta
             ' before "impianto", so a text with both sets the centralised-plant flags.
             ' "demolizione" and "ricostruzione" are tested before "1° livello".
             If scenario.Sostituzioni.Item(0).DescDopo.ToLower.Contains("demolizione") OrElse scenario.Sostituzioni.Item(0).DescDopo.ToLower.Contains("ricostruzione") Then
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneInvolucro
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
             ElseIf scenario.Sostituzioni.Item(0).DescDopo.ToLower.Contains("1° livello") Then
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.TetoPiano
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
             ElseIf scenario.Sostituzioni.Item(0).DescDopo.ToLower.Contains("centralizzato") Then 'impianto super 150kw
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Impianto
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                 pProgettoCorrente.InterventiProgetto.SostituzioneImpianto = True
                 pProgettoCorrente.InterventiProgetto.TrasformazioneCentralizzato = True
             ElseIf scenario.Sostituzioni.Item(0).DescDopo.ToLower.Contains("impianto") Then
-                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Impianto
+                pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                 pProgettoCorrente.InterventiProgetto.SostituzioneImpianto = True
                 pProgettoCorrente.InterventiProgetto.SostituzioneImpiantoRiscaldamento = True
                 pProgettoCorrente.InterventiProgetto.SostituzioneImpiantoACS = True
@@ -233,7 +233,7 @@ Partial Public Class ctrTabConfronta
             ' For envelope and flat-roof types, the checks on windows, opaque elements,
             ' precalculated elements and floors are reset in the project database before the
             ' export.
-            If pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneInvolucro OrElse pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.TetoPiano Then
+            If pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione OrElse pProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Then
                 Dim f As String = ClGlobal.File_DB
                 clCollezioneFinestre.SettaVerifiche(f, True, True, Nothing)
                 clCollezioneOpache.SettaVerifiche(f, True, Nothing)
@@ -273,7 +273,7 @@ Partial Public Class ctrTabConfronta
         newScenario.Diagnosi = Me.Diagnosi
         newScenario.Scenari = pScenari
         Dim NuovaSostituzione As New Sostituzione
-        NuovaSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Componente
+        NuovaSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         ' The new scenario starts with one component replacement bound to the generator to be
         ' replaced.
         NuovaSostituzione.GUIDCentraleDaSostuire = GUID_CT_Da_Sostituire
@@ -292,7 +292,7 @@ Partial Public Class ctrTabConfronta
         Dim NuovaSostituzione As New Sostituzione
         ' The new scenario starts with one air-handling replacement bound to the unit identified
         ' by guidUTA.
-        NuovaSostituzione.Tipo = E_TIPO_SOSTITUZIONES.CentraleTrattamentoAria
+        NuovaSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_UTA
         NuovaSostituzione.GUIDCentraleDaSostuire = guidUTA
 
         Dim newScenario As New frmConfronta_Scenario(pGUID)

@@ -159,11 +159,11 @@ Partial Public Class ctrTabConfronta
             ' Filtering rules: incentive scenarios are hidden under SuperBonus, software scenarios
             ' are hidden unless SuperBonusCertificatore is set, and precalculated ones are hidden
             ' unless Mostra_15459 is on.
-            If pProgettoCorrente.SuperBonus AndAlso (pScenari(j).TipoDiIntervento = Scenario.E_TIPO_REN.Incentivato) Then
+            If pProgettoCorrente.SuperBonus AndAlso (pScenari(j).TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO) Then
                 Continue For
             End If
 
-            If pProgettoCorrente.SuperBonusCertificatore = False AndAlso (pScenari(j).TipoDiIntervento = Scenario.E_TIPO_REN.Software) Then
+            If pProgettoCorrente.SuperBonusCertificatore = False AndAlso (pScenari(j).TipoDiIntervento = Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus) Then
                 Continue For
             End If
 
@@ -197,7 +197,7 @@ Partial Public Class ctrTabConfronta
             n1_2.Tag = j
             n1_2.Name = scCorrente.GUID
 
-            If scCorrente.TipoDiIntervento = Scenario.E_TIPO_REN.Condominiale Then
+            If scCorrente.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO Then
                 n1_2.Style = pStileSenzabold2Collettivo
             Else
                 n1_2.Style = pStileSenzabold2
@@ -454,7 +454,7 @@ Partial Public Class ctrTabConfronta
                 Dim scCorrente2 As Sostituzione
                 scCorrente2 = pScenari(j).Sostituzioni(k1)
 
-                If scCorrente2.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.CentraleTermica Then
+                If scCorrente2.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     Dim ctOLD As cl_CentraleTermica
                     Dim ctNew As cl_CentraleTermica
                     ctOLD = pEdificio.CentraliTermiche.Find(scCorrente2.GUIDCentraleDaSostuire)
@@ -471,7 +471,7 @@ Partial Public Class ctrTabConfronta
                     End If
                 End If
 
-                If scCorrente2.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Loghi Then
+                If scCorrente2.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING Then
                     If pProgettoCorrente.IsLombardia Then
                         scCorrente2.Note = "L'intervento non è calcolabile con CENED+2.0 Motore"
                     Else
@@ -541,7 +541,7 @@ Partial Public Class ctrTabConfronta
                     n2.Text = " NON VALIDA - " & n2.Text
                 End If
 
-                If scCorrente2.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.ProgettoEsterno Then
+                If scCorrente2.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE Then
 
                     If String.IsNullOrEmpty(scCorrente2.FileProgetto) Then
                         n2.Image = My.Resources.warning_n

@@ -103,14 +103,14 @@ Partial Public Class ctrTabConfronta
                 For j As Integer = 0 To pScenari(i).Sostituzioni.Count - 1
                     Dim sost As Sostituzione = pScenari(i).Sostituzioni(j)
 
-                    If sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Pompa_di_calore Then
+                    If sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                         sost.DescPrima = pEdificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire).Nome
                         sost.DescDopo = pEdificio.CentraliTermiche.Find(sost.GUIDCentraleNuova).Nome
                     End If
 
                     ' The note is reset to empty outside Lombardia, so a note from an earlier pass
                     ' does not stay.
-                    If sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.PROCESSING Then
+                    If sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING Then
                         If pProgettoCorrente.IsLombardia Then
                             sost.Note = "L'intervento non è calcolabile con CENED+2.0 Motore"
 

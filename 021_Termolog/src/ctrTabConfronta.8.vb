@@ -47,11 +47,11 @@ Partial Public Class ctrTabConfronta
             Dim Abilitato As Boolean = Diagnosi
             If Not Abilitato Then
                 If Archivi.ClGlobal.prog.SoloCERTIFICAZIONE Then
-                    If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PubliCert, True) Then
+                    If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Certificatore, True) Then
                         Abilitato = AbilitazioneCache.Cache.AbilitatoCertificatore(True)
                     End If
                 Else
-                    If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PubliProg, True) Then
+                    If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista, True) Then
                         Abilitato = AbilitazioneCache.Cache.AbilitatoProgettista(True)
                     End If
                 End If
@@ -181,8 +181,8 @@ Partial Public Class ctrTabConfronta
         Dim nodename As String = AlberoCorrente.SelectedNode.Name
         ' Cumulative scenarios are refreshed unless the selected scenario is itself a NettoZero
         ' one.
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.NettoZero_da_R90 _
-            AndAlso pScenarioSelezionatoDallUtente.TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.NettoZero_scenario_100 Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO _
+            AndAlso pScenarioSelezionatoDallUtente.TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then
             AggiornaScenariInsieme()
         End If
 
@@ -284,8 +284,8 @@ Partial Public Class ctrTabConfronta
 
 
 
-                If pScenari(ID).TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.NettoZero_da_R90 _
-                And pScenari(ID).TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.NettoZero_scenario_100 Then _
+                If pScenari(ID).TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO _
+                And pScenari(ID).TipoDiIntervento <> Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then _
                         pScenari(ID).Remove_Sostituzioni_Con_File_accessori(pEdificio)
 
 
@@ -325,27 +325,27 @@ Partial Public Class ctrTabConfronta
                 ' replacements have nothing to remove here.
                 Select Case pScenari(ID).Sostituzioni(ID_sostituzione).Tipo
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratori
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Archivi.Certificazione.Sostituzione.RemoveAccessori_SostituzioneGeneratori_2013(pFoldertemp, pScenari(ID).Sostituzioni(ID_sostituzione), pEdificio)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneSolareTermicoFotovoltaico
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                         Archivi.Certificazione.Sostituzione.RemoveAccessori_InstallazioneSolareTermicoFotovoltaico_2013(pFoldertemp, pScenari(ID).Sostituzioni(ID_sostituzione), pEdificio)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneValvole
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                         Archivi.Certificazione.Sostituzione.RemoveAccessori_InstallazioneValvole(pScenari(ID).Sostituzioni(ID_sostituzione).fileValvoleRegolazione)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VentilazioneMeccanica
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                         Archivi.Certificazione.Sostituzione.RemoveAccessori_VentilazioneMeccanica(pFoldertemp, pScenari(ID).Sostituzioni(ID_sostituzione).GUID)
 
                     Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Scheduling
                         Archivi.Certificazione.Sostituzione.RemoveAccessori_Scheduling(pFoldertemp, pScenari(ID).GUID, pScenari(ID).Sostituzioni(ID_sostituzione).GUID)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         Archivi.Certificazione.Sostituzione.RemoveAccessori_SostituzioneUTA(pScenari(ID).Sostituzioni(ID_sostituzione), pEdificio)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneRiscaldamento
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneRaffrescamento
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
 
 
                 End Select
@@ -395,7 +395,7 @@ Partial Public Class ctrTabConfronta
 
             GUID_Sc_Madri.Clear()
 
-            If pScenari(i).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.NettoZero_scenario_100 Then
+            If pScenari(i).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then
                 For Each s In pScenari(i).Sostituzioni
                     If Not GUID_Sc_Madri.Contains(s.GUID_Madre) Then
                         GUID_Sc_Madri.Add(s.GUID_Madre)

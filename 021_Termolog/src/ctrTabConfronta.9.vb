@@ -41,7 +41,7 @@ Partial Public Class ctrTabConfronta
             End If
             ' Designer scenarios open their own form and skip the validity check, project creation
             ' and automatic recalculation done for other types.
-            If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.E_ScenarioRenProgettista Then
+            If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then
                 Dim fScenarioProgettista As New frmConfronta_ScenarioProgettista
                 fScenarioProgettista.Scenari = pScenari
                 fScenarioProgettista.ScenarioInsieme = pScenari(idS)
@@ -50,7 +50,7 @@ Partial Public Class ctrTabConfronta
                     Scenari_Mostra(True)
                 End If
             Else
-                If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.E_ScenarioRenCollettivo Then
+                If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO Then
                     MsgBox(My.Resources.Resources.Lo_scenario_collettivo_non_è_m, MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
                 Else
                     ' Validation runs before the form opens, so an invalid scenario never reaches
@@ -78,7 +78,7 @@ Partial Public Class ctrTabConfronta
                 MsgBox(My.Resources.Resources.Lo_scenario_precalcolato_per_l, MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
                 Exit Sub
             End If
-            If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.E_ScenarioRenProgettista Then
+            If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then
                 Dim fScenarioProgettista As New frmConfronta_ScenarioProgettista
                 fScenarioProgettista.Scenari = pScenari
                 fScenarioProgettista.ScenarioInsieme = pScenari(idS)
@@ -87,7 +87,7 @@ Partial Public Class ctrTabConfronta
                     Scenari_Mostra(True)
                 End If
             Else
-                If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.E_ScenarioRenCollettivo Then
+                If pScenari(idS).TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO Then
                     MsgBox(My.Resources.Resources.Lo_scenario_collettivo_non_è_m, MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
                 Else
                     If Scenario_ControllaValido(pScenari(idS), True) = False Then Exit Sub
@@ -119,7 +119,7 @@ Partial Public Class ctrTabConfronta
             ' ok prosegui 
         Else
             If ClGlobal.prog.SoloCERTIFICAZIONE Then
-                If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.CERTIFICAZIONE, True) Then
+                If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Certificatore, True) Then
                     If AbilitazioneCache.Cache.AbilitatoCertificatore(True) Then
                         ' ok prosegui
                     Else
@@ -130,7 +130,7 @@ Partial Public Class ctrTabConfronta
                 End If
             Else
 
-                If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PROGETTAZIONE, True) Then
+                If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista, True) Then
                     If AbilitazioneCache.Cache.AbilitatoProgettista(True) Then
                         ' ok prosegui
                     Else
@@ -222,13 +222,13 @@ Partial Public Class ctrTabConfronta
             For Each Sost As TERMOLOG.Archivi.Certificazione.Sostituzione In pScenari(idS).Sostituzioni
                 If Not Sost Is Nothing Then
                     Select Case Sost.Tipo
-                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_InstallazioneSolareTermico
+                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                             MsgBox(My.Resources.Resources.Attenzione_Non_è_possibile_dup, MsgBoxStyle.Information, "TERMOLOG")
                             DaDuplicare = True
-                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SostituzioneApparecchiatureACondensazione
+                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                             MsgBox(My.Resources.Resources.Attenzione_Non_è_possibile_dup0, MsgBoxStyle.Information, "TERMOLOG")
                             DaDuplicare = True
-                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SostituzionePMP
+                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                             MsgBox(My.Resources.Resources.Attenzione_Non_è_possibile_dup1, MsgBoxStyle.Information, "TERMOLOG")
                             DaDuplicare = True
                     End Select
@@ -256,11 +256,11 @@ Partial Public Class ctrTabConfronta
                     NewSost.GUID = System.Guid.NewGuid.ToString
 
                     Select Case NewSost.Tipo
-                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_InstallazioneSolareFotovoltaico
+                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                             ' Photovoltaic and valve replacements also have their accessories
                             ' duplicated through these helpers; other types rely on Clone alone.
                             Sostituzione.DuplicaAccessori_InstallazioneSolareTermicoFotovoltaico_2013(NewSost.GUIDSolareTermico, NewSost.GUIDSolareFoto, pFoldertemp, NewSost, pEdificio)
-                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_InstallazioneValvole
+                        Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                             Sostituzione.DuplicaAccessori_InstallazioneValvole(pFoldertemp, NewSost)
                     End Select
 
@@ -290,13 +290,13 @@ Partial Public Class ctrTabConfronta
             ' duplica il progetto relativo solo alla sostituzione selezionata
             ' Prima di duplicare bisogna fare dei controlli
             Select Case pScenari(idS).Sostituzioni(idSost).Tipo
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_InstallazioneSolareTermico
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                     MsgBox(My.Resources.Resources.Attenzione_Non_è_possibile_dup2, MsgBoxStyle.Information, "TERMOLOG")
                     DaDuplicare = True
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SostituzioneApparecchiatureACondensazione
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                     MsgBox(My.Resources.Resources.Attenzione_Non_è_possibile_dup3, MsgBoxStyle.Information, "TERMOLOG")
                     DaDuplicare = True
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SostituzionePMP
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                     MsgBox(My.Resources.Resources.Attenzione_Non_è_possibile_dup4, MsgBoxStyle.Information, "TERMOLOG")
                     DaDuplicare = True
             End Select
@@ -307,9 +307,9 @@ Partial Public Class ctrTabConfronta
             NewSostituzione = s.Clone
 
             Select Case NewSostituzione.Tipo
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_InstallazioneSolareFotovoltaico
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     Sostituzione.DuplicaAccessori_InstallazioneSolareTermicoFotovoltaico_2013(NewSostituzione.GUIDSolareTermico, NewSostituzione.GUIDSolareFoto, pFoldertemp, NewSostituzione, pEdificio)
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_InstallazioneValvole
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                     Sostituzione.DuplicaAccessori_InstallazioneValvole(Me.pFoldertemp, NewSostituzione)
             End Select
             Me.pScenari(idS).Sostituzioni.Add(NewSostituzione)
@@ -338,7 +338,7 @@ Partial Public Class ctrTabConfronta
         ' A pre-calculated scenario leaves silently, with no message.
         If pScenarioSelezionatoDallUtente.PrecalcolatoPerVAN Then Exit Function
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.E_ScenarioRenProgetto Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then
             ' E_ScenarioRenProgetto
             MsgBox("Lo scenario selezionato è già un progetto", MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
             Exit Function
@@ -359,7 +359,7 @@ Partial Public Class ctrTabConfronta
         If Not UtenteHaSelezionatoUnoScenario(True) Then Exit Function
         If pScenarioSelezionatoDallUtente.PrecalcolatoPerVAN Then Exit Function
 
-        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.E_ScenarioRenProgetto Then
+        If pScenarioSelezionatoDallUtente.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then
             ' E_ScenarioRenProgetto
             MsgBox("Lo scenario selezionato è un progetto." & vbCrLf & "Puoi creare un certificato dal menù Stampa del file " & System.IO.Path.GetFileNameWithoutExtension(pScenarioSelezionatoDallUtente.Sostituzioni(0).FileProgetto), MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
             Exit Function

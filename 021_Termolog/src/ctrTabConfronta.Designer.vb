@@ -410,7 +410,7 @@ Partial Class ctrTabConfronta
         Me.txtPayback.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtPayback.Name = "txtPayback"
         Me.txtPayback.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtPayback.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtPayback.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPayback.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtPayback.ValoreMaxValidazione = 0.0R
         Me.txtPayback.ValoreMinValidazione = 0.0R
@@ -426,7 +426,7 @@ Partial Class ctrTabConfronta
         Me.txtPeriodo.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtPeriodo.Name = "txtPeriodo"
         Me.txtPeriodo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtPeriodo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtPeriodo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPeriodo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtPeriodo.ValoreMaxValidazione = 0.0R
         Me.txtPeriodo.ValoreMinValidazione = 0.0R
@@ -442,7 +442,7 @@ Partial Class ctrTabConfronta
         Me.txtRi.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtRi.Name = "txtRi"
         Me.txtRi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtRi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtRi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtRi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtRi.ValoreMaxValidazione = 0.0R
         Me.txtRi.ValoreMinValidazione = 0.0R
@@ -458,7 +458,7 @@ Partial Class ctrTabConfronta
         Me.txtR.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.txtR.Name = "txtR"
         Me.txtR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtR.ValoreMaxValidazione = 0.0R
         Me.txtR.ValoreMinValidazione = 0.0R
@@ -949,7 +949,7 @@ Partial Class ctrTabConfronta
         resources.ApplyResources(Me.txtPayback2, "txtPayback2")
         Me.txtPayback2.Name = "txtPayback2"
         Me.txtPayback2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtPayback2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtPayback2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPayback2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtPayback2.ValoreMaxValidazione = 0.0R
         Me.txtPayback2.ValoreMinValidazione = 0.0R
@@ -965,7 +965,7 @@ Partial Class ctrTabConfronta
         resources.ApplyResources(Me.txtPeriodo2, "txtPeriodo2")
         Me.txtPeriodo2.Name = "txtPeriodo2"
         Me.txtPeriodo2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtPeriodo2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtPeriodo2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtPeriodo2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtPeriodo2.ValoreMaxValidazione = 0.0R
         Me.txtPeriodo2.ValoreMinValidazione = 0.0R
@@ -981,7 +981,7 @@ Partial Class ctrTabConfronta
         resources.ApplyResources(Me.txtRi2, "txtRi2")
         Me.txtRi2.Name = "txtRi2"
         Me.txtRi2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtRi2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtRi2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtRi2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtRi2.ValoreMaxValidazione = 0.0R
         Me.txtRi2.ValoreMinValidazione = 0.0R
@@ -997,7 +997,7 @@ Partial Class ctrTabConfronta
         resources.ApplyResources(Me.txtR2, "txtR2")
         Me.txtR2.Name = "txtR2"
         Me.txtR2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numero
-        Me.txtR2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Tre_cifre_decimali
+        Me.txtR2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
         Me.txtR2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.SoloNumeri
         Me.txtR2.ValoreMaxValidazione = 0.0R
         Me.txtR2.ValoreMinValidazione = 0.0R

@@ -63,11 +63,11 @@ Partial Public Class ctrUI
         ' Dates before 2019 always get 2.5.
         If DateBlower.Value.Year >= 2019 Then
             Select Case ClGlobal.prog.TipoIntervento_Legge90
-                Case clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_1_COMMA_C
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                     HelperTextBox.InitNumericTextbox(txtn50Blower, 2.0, 1, 0)
-                Case clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_1_COMMA_D,
-                        clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_1_COMMA_E_COMMA_1,
-                        clProgetto.E_INTERVENTI_LEGGE90.LEGGE90_1_COMMA_E_COMMA_2
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello,
+                        clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello,
+                        clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
 
                     HelperTextBox.InitNumericTextbox(txtn50Blower, 2.5, 1, 0)
             End Select

@@ -218,7 +218,7 @@ Partial Class ctrUI
         Me.txtMillAsc.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtMillAsc, "txtMillAsc")
         Me.txtMillAsc.Name = "txtMillAsc"
-        Me.txtMillAsc.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumeri
+        Me.txtMillAsc.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtMillAsc.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtMillAsc.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Codice
         Me.ToolTip1.SetToolTip(Me.txtMillAsc, resources.GetString("txtMillAsc.ToolTip"))
@@ -228,7 +228,7 @@ Partial Class ctrUI
         Me.txtMill.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtMill, "txtMill")
         Me.txtMill.Name = "txtMill"
-        Me.txtMill.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumeri
+        Me.txtMill.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtMill.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtMill.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Codice
         Me.ToolTip1.SetToolTip(Me.txtMill, resources.GetString("txtMill.ToolTip"))
@@ -246,7 +246,7 @@ Partial Class ctrUI
         Me.txtn50Blower.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtn50Blower, "txtn50Blower")
         Me.txtn50Blower.Name = "txtn50Blower"
-        Me.txtn50Blower.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumeri
+        Me.txtn50Blower.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtn50Blower.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtn50Blower.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Codice
         Me.ToolTip1.SetToolTip(Me.txtn50Blower, resources.GetString("txtn50Blower.ToolTip"))
@@ -265,7 +265,7 @@ Partial Class ctrUI
         Me.txtMillCont.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtMillCont, "txtMillCont")
         Me.txtMillCont.Name = "txtMillCont"
-        Me.txtMillCont.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumeri
+        Me.txtMillCont.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtMillCont.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtMillCont.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Codice
         Me.ToolTip1.SetToolTip(Me.txtMillCont, resources.GetString("txtMillCont.ToolTip"))
@@ -275,7 +275,7 @@ Partial Class ctrUI
         Me.txtMillInv.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtMillInv, "txtMillInv")
         Me.txtMillInv.Name = "txtMillInv"
-        Me.txtMillInv.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumeri
+        Me.txtMillInv.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtMillInv.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtMillInv.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Codice
         Me.ToolTip1.SetToolTip(Me.txtMillInv, resources.GetString("txtMillInv.ToolTip"))
@@ -285,7 +285,7 @@ Partial Class ctrUI
         Me.txtMillImp.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtMillImp, "txtMillImp")
         Me.txtMillImp.Name = "txtMillImp"
-        Me.txtMillImp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.SoloNumeri
+        Me.txtMillImp.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtMillImp.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Standard
         Me.txtMillImp.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Codice
         Me.ToolTip1.SetToolTip(Me.txtMillImp, resources.GetString("txtMillImp.ToolTip"))

@@ -382,7 +382,7 @@ Partial Public Class ctrVentilazione
                 ' are overwritten after the generic save, so these lines must stay after the
                 ' Salva_ calls above.
                 If QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione Then
-                    ilLocale.collVentilazione_Servizi.FindBy_Servizio(QualeServizio).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Riscaldamento
+                    ilLocale.collVentilazione_Servizi.FindBy_Servizio(QualeServizio).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione
                     ilLocale.collVentilazione_Servizi.FindBy_Servizio(QualeServizio).PortataDiretta.PortataMeccanica.Eta_hru_eff = txtEtahru_eff_V.Value
                 End If
             Next i

@@ -77,23 +77,23 @@ Partial Public Class ctrVentilazione
             If chkFlussoAria.Checked Then
                 Dim strServ As String = ""
                 Select Case QualeServizio_Attivo
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.HP
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                         strServ = My.Resources._della_temperatura_invernale_d
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CO
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                         strServ = My.Resources._della_temperatura_estiva_di_i
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.DEHU
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Deumidificazione
                         strServ = My.Resources._della_temperatura_invernale_d0
                 End Select
 
 
                 ' Emptiness is checked only for heating and cooling. Dehumidification has no
                 ' temperature check at all.
-                If QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.HP Then
+                If QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento Then
                     If txtT_ImmissioneFlussoAriah.Text = "" Then
                         MsgBox(My.Resources.E_necessario_inserire_il_valor66 & strServ, MsgBoxStyle.Exclamation, strTitolo)
                         txtT_ImmissioneFlussoAriah.Focus() : Exit Function
                     End If
-                ElseIf QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CO Then
+                ElseIf QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento Then
                     If txtT_ImmissioneFlussoAriac.Text = "" Then
                         MsgBox(My.Resources.E_necessario_inserire_il_valor66 & strServ, MsgBoxStyle.Exclamation, strTitolo)
                         txtT_ImmissioneFlussoAriac.Focus() : Exit Function
@@ -101,7 +101,7 @@ Partial Public Class ctrVentilazione
                 End If
 
                 Select Case QualeServizio_Attivo
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.HP
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                         ' The heating supply temperature may not exceed the zone's heating indoor
                         ' temperature, and the cooling one may not be below the cooling indoor
                         ' temperature.
@@ -110,12 +110,12 @@ Partial Public Class ctrVentilazione
                             txtT_ImmissioneFlussoAriah.Focus() : Exit Function
                         End If
 
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CO
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                         If txtT_ImmissioneFlussoAriac.Text < ZR.TempIntRaffrescamento Then
                             MsgBox(My.Resources.Il_valore_della_temperatura_es & Format(ZR.TempIntRaffrescamento, "#,##0.0") & " °C].", MsgBoxStyle.Exclamation, strTitolo)
                             txtT_ImmissioneFlussoAriac.Focus() : Exit Function
                         End If
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.DEHU
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Deumidificazione
 
                 End Select
             End If
@@ -154,13 +154,13 @@ Partial Public Class ctrVentilazione
         ' Only "both fans" shows the efficiency panel. The direct-exhaust panel can appear only in
         ' the two single-fan modes and only when boolDiretta is set.
         Select Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Enum_FunzionamentoVentilatori(Me.cmbFunzionamentoVentilatori.Text)
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Entrambi_i_ventilatori
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                 bQve_ext = True : bQve_sup = True : bRiscRaff = True : boolSempliceFlusso = False : bEtaReq = True
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_il_ventilatore_di_est
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
                 bQve_ext = True : bQve_sup = True : bRiscRaff = True : boolSempliceFlusso = False
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_il_ventilatore_di_imm
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
                 bRiscRaff = True : bQve_ext = False : bQve_sup = True : bcmbZNR = boolDiretta : boolSempliceFlusso = True
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_il_ventilatore_di_est0
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                 bQve_ext = True : bQve_sup = False : bcmbZNR = boolDiretta : boolSempliceFlusso = True
         End Select
         Me.Panel_qve_ext_6.Visible = bQve_ext
@@ -224,7 +224,7 @@ Partial Public Class ctrVentilazione
     Private Sub chkFreeCooling_CheckedChanged(sender As Object, e As EventArgs) Handles chkFreeCooling.CheckedChanged
         Modificato = True
         ' Night free-cooling flow is asked for only with cooling active or in simplified mode.
-        Me.Panel_qve_night.Visible = Me.chkFreeCooling.Checked AndAlso (QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.CO OrElse Me.Semplificato)
+        Me.Panel_qve_night.Visible = Me.chkFreeCooling.Checked AndAlso (QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento OrElse Me.Semplificato)
     End Sub
 
     Private Sub chkImpiantoMistoAriaAcqua_CheckedChanged(sender As Object, e As EventArgs) Handles chkImpiantoMistoAriaAcqua.CheckedChanged
@@ -288,10 +288,10 @@ Partial Public Class ctrVentilazione
         ' boolDiretta is set. Supply-only is always listed.
         Dim bCond As Boolean = Not boolNaturale And Not boolDiretta
         If Not bCond Then
-            Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Entrambi_i_ventilatori))
-            Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_il_ventilatore_di_est))
+            Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero))
+            Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero))
         End If
-        Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_il_ventilatore_di_imm))
+        Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione))
 
         ' Index 2 shows the mixed air-water panel and leaves out the second extraction-only mode.
         Select Case Me.cmbTipologiaVentilazione.SelectedIndex
@@ -300,7 +300,7 @@ Partial Public Class ctrVentilazione
             Case Else
                 Me.PanelImpiantoMistoAriaAcqua_3.Visible = False
 
-                Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_il_ventilatore_di_est0))
+                Me.cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione))
 
         End Select
         Me.cmbFunzionamentoVentilatori.EndUpdate()

@@ -119,7 +119,7 @@ Partial Public Class ctrVentilazione
     Private Sub Scelta_Naturale_Meccanica(Optional ByVal MECCANICA_permettoPotateIndirette As Boolean = True)
         On Error Resume Next
         ' The indirect box is hidden for the Estrazione service or when the caller passes False.
-        chkPresenti_PortateIndirette.Visible = Not (QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estrazione) And MECCANICA_permettoPotateIndirette
+        chkPresenti_PortateIndirette.Visible = Not (QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione) And MECCANICA_permettoPotateIndirette
         ' A hidden box is forced unchecked. If it was checked, this raises CheckedChanged, which
         ' sets Modificato.
         If Not chkPresenti_PortateIndirette.Visible Then chkPresenti_PortateIndirette.Checked = False
@@ -146,7 +146,7 @@ Partial Public Class ctrVentilazione
         On Error Resume Next
         ' The imposed-index panel appears only for the Diretta service, even when the box is
         ' checked.
-        PanelImponiPortateAriaIndici.Visible = chkImponiPortateAriaIndici.Checked AndAlso QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Diretta
+        PanelImponiPortateAriaIndici.Visible = chkImponiPortateAriaIndici.Checked AndAlso QualeServizio_Attivo = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
         If chkImponiPortateAriaIndici.Checked Then txtQop.Focus()
 
         Modificato = True

@@ -66,7 +66,7 @@ Partial Class ctrZONA_2013
         End If
 
         If CtrVentilazioneZona1 IsNot Nothing Then
-            CtrVentilazioneZona1.NewLoad(zonaDaCaricare, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Nulla, pLocalePerVentilazioneDiZona)
+            CtrVentilazioneZona1.NewLoad(zonaDaCaricare, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, pLocalePerVentilazioneDiZona)
 
             If (zonaDaCaricare.boolVentilazione_DiZona = True) Then
                 ' The collection is indexed from 1. The supply air temperature is copied only for

@@ -150,7 +150,7 @@ Partial Public Class ctrZONA_2013
         ventilazioneLocale_H.Semplificato = Not chkLocale_VentilazioneAvanzata.Checked
 
 
-        ventilazioneLocale_H.NewLoad(LaZonaR, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RIS, IlLocale)
+        ventilazioneLocale_H.NewLoad(LaZonaR, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, IlLocale)
         ' The child indices are reset after NewLoad so the five ventilation controls always sit in
         ' the fixed order 0 to 4 inside the panel.
         ExpandablePanel_LOCALE_Ventilazione.Controls.SetChildIndex(ventilazioneLocale_V, 0)

@@ -369,7 +369,7 @@ Partial Public Class ctrZONA_2013
         ' Lighting flags are saved only for non-residential zones or residential property-unit
         ' zones. Otherwise lighting is forced off, and the zone-level flag keeps its previous
         ' value.
-        If (Not residenziale) Or (residenziale And ZonaDaRegistrare.SubClassificazione = clProgetto.E_SUBCLASSIFICAZIONE.UnitaImmobiliare) Then
+        If (Not residenziale) Or (residenziale And ZonaDaRegistrare.SubClassificazione = clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Edifici_residenziali) Then
             ZonaDaRegistrare.boolIlluminazionePresente = chkPresenteILLUMINAZIONE.Checked
             ZonaDaRegistrare.boolIlluminazionePresente_DiZona = chkPresenteILLUMINAZIONE_Zona.Checked
         Else

@@ -31,7 +31,7 @@ Partial Public Class ctrZONA_2013
                     If Not .PortataDiretta Is Nothing Then
                         If Not .PortataDiretta.PortataMeccanica Is Nothing Then
 
-                            If .QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.MultiplaImmissioneEstrazione Then
+                            If .QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento Then
                                 .PortataDiretta.PortataMeccanica.T_ImmissioneFlussoAria = CtrVentilazioneZona1.txtT_ImmissioneFlussoAriac.Value
                                 .PortataDiretta.PortataMeccanica.Eta_hru_eff = CtrVentilazioneZona1.txtEtahru_eff_C.Value
                                 .PortataDiretta.PortataMeccanica.boolFreeCooling = CtrVentilazioneZona1.chkFreeCooling.Checked
@@ -52,8 +52,8 @@ Partial Public Class ctrZONA_2013
 
                             ' The extraction service is forced to plain ventilation and takes its
                             ' efficiency from the _V box rather than the _C box used above.
-                            If .QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estrazione Then
-                                .PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione
+                            If .QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione Then
+                                .PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
                                 .PortataDiretta.PortataMeccanica.Eta_hru_eff = CtrVentilazioneZona1.txtEtahru_eff_V.Value
                             End If
                         End If

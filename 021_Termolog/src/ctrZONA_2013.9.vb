@@ -210,7 +210,7 @@ Partial Public Class ctrZONA_2013
         ' H works in simplified mode whenever advanced is unchecked, and always carries the single
         ' (Unico) service.
         ventilazioneLocale_H.Semplificato = Not chkLocale_VentilazioneAvanzata.Checked
-        ventilazioneLocale_H.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Unico, IlLocale)
+        ventilazioneLocale_H.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, IlLocale)
         ' The quota panel needs a building ventilation system, zone-level ventilation and
         ' VentilazionePercentuale all true.
         ventilazioneLocale_PannelloQuota.Visible = (Not prog.EdificioNonDotatoDiImpianto_VENT_2013 AndAlso LaZonaR.boolVentilazione_DiZona AndAlso LaZonaR.VentilazionePercentuale)
@@ -282,7 +282,7 @@ Partial Public Class ctrZONA_2013
                 ventilazioneLocale_V.Dock = DockStyle.Top
             End If
             ventilazioneLocale_V.VisibileAiuto = False
-            ventilazioneLocale_V.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Estate, IlLocale)
+            ventilazioneLocale_V.NewLoad(LaZonaR, Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, IlLocale)
 
             If ventilazioneLocale_C Is Nothing Then
                 ventilazioneLocale_C = New ctrVentilazione

@@ -90,9 +90,9 @@ Public Class frmAPE2015_ComeStampoAPE
         End If
         cmbOggettoAttestato.BeginUpdate()
         cmbOggettoAttestato.Items.Clear()
-        cmbOggettoAttestato.Items.Add(Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.NUOVO_EDIFICIO))
-        cmbOggettoAttestato.Items.Add(Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_ESISTENTE))
-        cmbOggettoAttestato.Items.Add(Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.BANDO_VSS))
+        cmbOggettoAttestato.Items.Add(Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO))
+        cmbOggettoAttestato.Items.Add(Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE))
+        cmbOggettoAttestato.Items.Add(Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA))
         ' This is only a default; Mostra overwrites it with the stored value. Registra maps the
         ' displayed text back to the enum, so every item must be a string the Da...AEnum
         ' converters recognise.
@@ -101,15 +101,15 @@ Public Class frmAPE2015_ComeStampoAPE
 
         cmbTipoCertificatore.BeginUpdate()
         cmbTipoCertificatore.Items.Clear()
-        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Accreditato))
-        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Notorio))
-        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Non_Censito))
+        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Ente_OrganismoPubblico))
+        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.TecnicoAbilitato))
+        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.EnergyManager))
         cmbTipoCertificatore.SelectedIndex = 1
         cmbTipoCertificatore.EndUpdate()
         LookupProprietario.AbilitaAggiunta = False
         LookupProprietario.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Proprietario
         LookupCertificatore.AbilitaAggiunta = False
-        LookupCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.TecnicoCertificatore
+        LookupCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Certificatore
         If pAPEConvenevlarix Then
             Label5.Visible = False
             LookupProprietario.Visible = False
@@ -144,13 +144,13 @@ Public Class frmAPE2015_ComeStampoAPE
         ' Only the Notorio certifier type is allowed on this portal, and the BANDO_VSS subject is
         ' not.
         If Archivi.ClGlobal.prog.IsAosta Then
-            If Archivi.ClGlobal.prog.TipoCertificatore <> Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Notorio Then
+            If Archivi.ClGlobal.prog.TipoCertificatore <> Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.TecnicoAbilitato Then
                 MsgBox(My.Resources.Il_portale_Regione_Valle_d_Aos, MsgBoxStyle.Information, My.Resources.Attenzione)
                 cmbTipoCertificatore.Focus()
                 Return False
             End If
 
-            If Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.BANDO_VSS Then
+            If Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA Then
                 MsgBox(My.Resources.Il_portale_Regione_Valle_d_Aos0, MsgBoxStyle.Information, My.Resources.Attenzione)
                 cmbOggettoAttestato.Focus()
                 Return False
@@ -192,7 +192,7 @@ Public Class frmAPE2015_ComeStampoAPE
         On Error Resume Next
         txtCodiceIdentificativo.Text = Archivi.ClGlobal.prog.NCertificato
         If pAPEConvenevlarix Then
-            cmbOggettoAttestato.Text = Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.NUOVO_EDIFICIO)
+            cmbOggettoAttestato.Text = Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO)
         Else
             cmbOggettoAttestato.Text = Archivi.clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(Archivi.ClGlobal.prog.APE2015_OggettoAttestato)
         End If

@@ -39,9 +39,9 @@ Public Class frmApeHtml
             End If
         Else
             If Archivi.ClGlobal.prog.IsTrento Then
-                If Archivi.ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.D_residenziale_congelato_ON OrElse
-                            Archivi.ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.F_ospedaliere_congelato_ON OrElse
-                            Archivi.ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.flagA_residenziale Then
+                If Archivi.ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1 OrElse
+                            Archivi.ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_3 OrElse
+                            Archivi.ClGlobal.prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1 Then
                     ctrapehtml1.new_load(0, ctrApeHtml.E_QUALEMODELLO.APE_TRENTO, istanzaAPE)
                 Else
                     ctrapehtml1.new_load(0, ctrApeHtml.E_QUALEMODELLO.APE_TRENTO_NR, istanzaAPE)

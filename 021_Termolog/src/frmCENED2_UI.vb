@@ -226,9 +226,9 @@ Public Class frmCENED2_UI
 
         Button1.Image = Archivi.My.Resources.Resources.info_pdf_16
         cmbTipoCertificatore.Items.Clear()
-        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.APE))
-        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.CERTIFICAZIONE_SMARTER))
-        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.CERTIFICAZIONE_SUPERBONUS))
+        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Ente_OrganismoPubblico))
+        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.TecnicoAbilitato))
+        cmbTipoCertificatore.Items.Add(Archivi.clProgetto.DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.EnergyManager))
 
         ComboBoxEx1.Items.Add("Intero edificio")
         ComboBoxEx1.Items.Add("Unità immobiliare")
@@ -308,7 +308,7 @@ Public Class frmCENED2_UI
         cmbProprietario3.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.PROPRIETARIO
         cmbProprietario4.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.PROPRIETARIO
         cmbAmministratore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.AMMINISTRATORE
-        cmbResponsabile.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.RESPONSABILE_IMPIANTO
+        cmbResponsabile.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Responsabile
         cmbCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.CERTIFICATORE
 
         lblProprietario.Visible = False

@@ -68,7 +68,7 @@ Partial Class frmCasaClimaPro
         Me.ProgressBar1.ChunkColor = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(219, Byte), Integer), CType(CType(200, Byte), Integer))
         Me.ProgressBar1.ChunkColor2 = System.Drawing.Color.FromArgb(CType(CType(198, Byte), Integer), CType(CType(219, Byte), Integer), CType(CType(200, Byte), Integer))
         Me.ProgressBar1.LimiteTimer = CType(0UL, ULong)
-        Me.ProgressBar1.ModalitaTesto = RensaTra.Controlli.LogicalProgress.TipoModalitaTesto.None
+        Me.ProgressBar1.ModalitaTesto = RensaTra.Controlli.LogicalProgress.TipoModalitaTesto.Nessuno
         Me.ProgressBar1.Name = "ProgressBar1"
         Me.ProgressBar1.Style = CType(7, DevComponents.DotNetBar.eDotNetBarStyle)
         Me.ProgressBar1.UseWaitCursor = True

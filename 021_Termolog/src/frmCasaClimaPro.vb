@@ -17,7 +17,7 @@ Partial Public Class frmCasaClimaPro
         lblStato.Text = String.Empty
 
         ' The designer sets text mode to None; Custom lets the text set below appear on the bar.
-        ProgressBar1.ModalitaTesto = RensaTra.Controlli.LogicalProgress.TipoModalitaTesto.Custom
+        ProgressBar1.ModalitaTesto = RensaTra.Controlli.LogicalProgress.TipoModalitaTesto.Testo
         ProgressBar1.Text = "Esportazione in corso.."
         ' OK stays disabled until EsportazioneCompletata enables it.
         OK_Button.Enabled = False

@@ -92,10 +92,10 @@ Partial Public Class frmConfronta_Scenario
             ' While adding, the pending entry is always the last one in Sostituzioni, because
             ' every add path appends it. Its accessories are cleaned up before RemoveAt because
             ' the cleanup reads the entry.
-            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiGeneratore Then
+            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                 Archivi.Certificazione.Sostituzione.RemoveAccessori_SostituzioneGeneratori_2013(Archivi.ClGlobal.folderTemp, Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1), Archivi.ClGlobal.edificio)
             End If
-            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA Then
+            If Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA Then
                 Archivi.Certificazione.Sostituzione.RemoveAccessori_SostituzioneUTA(Scenario.Sostituzioni(Scenario.Sostituzioni.Count - 1), Archivi.ClGlobal.edificio)
             End If
             Scenario.Sostituzioni.RemoveAt(Scenario.Sostituzioni.Count - 1)
@@ -131,12 +131,12 @@ Partial Public Class frmConfronta_Scenario
         On Error Resume Next
         ' Only ISTAT scenarios add anything here. The other types do nothing.
         Select Case getCombo()
-            Case Certificazione.Scenario.E_TIPO_REN.ISTAT
+            Case Certificazione.Scenario.E_TIPO_REN.REN1
                 If Archivi.ClGlobal.prog.SuperBonus Then
                     ' With SuperBonus active, only btnAggiungiIntervento adds an entry. Its Tag
                     ' chooses between a roof and a structure entry.
                     If sender Is btnAggiungiIntervento Then
-                        If sender Is btnAggiungiIntervento AndAlso btnAggiungiIntervento.Tag = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiCopertura Then
+                        If sender Is btnAggiungiIntervento AndAlso btnAggiungiIntervento.Tag = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
                             SostituzioneDiCoperturaToolStripMenuItem.PerformClick()
                         Else
                             SostituzioneDiStrutturaToolStripMenuItem.PerformClick()
@@ -146,17 +146,17 @@ Partial Public Class frmConfronta_Scenario
                     SostituzioneDiStrutturaToolStripMenuItem.PerformClick()
                 End If
 
-            Case Certificazione.Scenario.E_TIPO_REN.SUPERBONUS
+            Case Certificazione.Scenario.E_TIPO_REN.REN2
 
-            Case Certificazione.Scenario.E_TIPO_REN.MOTORE
+            Case Certificazione.Scenario.E_TIPO_REN.REN3
 
-            Case Certificazione.Scenario.E_TIPO_REN.CLIMA
+            Case Certificazione.Scenario.E_TIPO_REN.REN4
 
-            Case Certificazione.Scenario.E_TIPO_REN.QUALITA
+            Case Certificazione.Scenario.E_TIPO_REN.REN5
 
-            Case Certificazione.Scenario.E_TIPO_REN.FONTI
+            Case Certificazione.Scenario.E_TIPO_REN.REN6
 
-            Case Certificazione.Scenario.E_TIPO_REN.COLONNINE
+            Case Certificazione.Scenario.E_TIPO_REN.DINAMICO
 
         End Select
     End Sub
@@ -172,20 +172,20 @@ Partial Public Class frmConfronta_Scenario
                 ' Accessory cleanup reads fields of the entry itself, so it must run before the
                 ' entry is removed from the list. Refrigeration-unit and terminal-unit
                 ' replacements have no cleanup here.
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiGeneratore
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                     Certificazione.Sostituzione.RemoveAccessori_SostituzioneGeneratori_2013(Archivi.ClGlobal.folderTemp, Scenario.Sostituzioni(idx), Archivi.ClGlobal.edificio)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneSolareTermico
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     Certificazione.Sostituzione.RemoveAccessori_InstallazioneSolareTermicoFotovoltaico_2013(Archivi.ClGlobal.folderTemp, Scenario.Sostituzioni(idx), Archivi.ClGlobal.edificio)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneValvole
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                     Certificazione.Sostituzione.RemoveAccessori_InstallazioneValvole(Scenario.Sostituzioni(idx).fileValvoleRegolazione)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneVMC
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                     Certificazione.Sostituzione.RemoveAccessori_VentilazioneMeccanica(Archivi.ClGlobal.folderTemp, Scenario.Sostituzioni(idx).GUID)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneSistemiControllo
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                     Certificazione.Sostituzione.RemoveAccessori_Scheduling(Archivi.ClGlobal.folderTemp, Scenario.GUID, Scenario.Sostituzioni(idx).GUID)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                     Certificazione.Sostituzione.RemoveAccessori_SostituzioneUTA(Scenario.Sostituzioni(idx), Archivi.ClGlobal.edificio)
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGruppoFrigorifero
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUnitaTerminale
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
             End Select
             Scenario.Sostituzioni.Remove(Scenario.Sostituzioni(idx))
             ' The list entry is already removed, so later tags must shift down by one to keep
@@ -207,7 +207,7 @@ Partial Public Class frmConfronta_Scenario
         On Error Resume Next
         If ListView1.SelectedItems.Count = 0 Then Exit Sub
         Dim idx As Integer = Math.Abs(ListView1.SelectedItems(0).Tag)
-        If Scenario.Sostituzioni(idx).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiGeneratore Then
+        If Scenario.Sostituzioni(idx).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
             MsgBox(My.Resources.Non_è_possibile_duplicare_una_, vbInformation, My.Resources.Attenzione)
             Exit Sub
         End If
@@ -272,9 +272,9 @@ Partial Public Class frmConfronta_Scenario
         ButtonX2.Visible = False
         If Archivi.ClGlobal.prog.SuperBonusCertificatore Then
             Select Case Scenario.Sostituzioni(idx).Tipo
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiStruttura
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                     Select Case Scenario.Sostituzioni(idx).TipoStruttura
-                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaPareteGenerica
+                        Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                             Select Case getCombo()
                                 Case 1
                                     ButtonX1.Tag = pPreAWS & "Intervento_cappotto_ponti.pdf"
@@ -284,9 +284,9 @@ Partial Public Class frmConfronta_Scenario
                         Case Else
                             Select Case Scenario.Sostituzioni(idx).TipoStruttura
 
-                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaFinestra
+                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                     ButtonX1.Tag = pPreAWS & "Intervento_serramenti.pdf"
-                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaPontoTermico
+                                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                                     ButtonX1.Tag = pPreAWS & "Intervento_ponti.pdf"
                                 Case Else
                                     ButtonX1.Tag = pPreAWS & "Intervento_cappotto_ponti.pdf"
@@ -294,14 +294,14 @@ Partial Public Class frmConfronta_Scenario
                     End Select
                     ButtonX2.Tag = "https://youtu.be/wj00H3qm32A"
                     ButtonX2.Visible = True
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiGeneratore
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                     ButtonX1.Tag = pPreAWS & "Intervento_generatore.pdf"
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneSolareTermico
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     ButtonX1.Tag = pPreAWS & "Intervento_solare_termico_fotovoltaico.pdf"
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SemplificazioneLCAV
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
                     ButtonX2.Tag = "https://youtu.be/hFOGm2QJg4w"
                     ButtonX2.Visible = True
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiCopertura
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                     ButtonX2.Tag = "https://youtu.be/6IdRpF5hN4M"
                     ButtonX2.Visible = True
                 Case Else
@@ -316,9 +316,9 @@ Partial Public Class frmConfronta_Scenario
     ''' that is passed in. Other types return CostoTotale unchanged.
     ''' </summary>
     Private Function calcolaTotale(sost As Archivi.Certificazione.Sostituzione) As Double
-        If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiStruttura OrElse sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiCopertura Then
+        If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR Then
             sost.CostoIntervento.Quantita = sost.Area
-            If sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaFinestra Then sost.CostoIntervento.NrElementi = sost.NumeroFinestre
+            If sost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then sost.CostoIntervento.NrElementi = sost.NumeroFinestre
         End If
         Return sost.CostoIntervento.CostoTotale
     End Function
@@ -335,19 +335,19 @@ Partial Public Class frmConfronta_Scenario
     Private Sub SostituzioneDiStrutturaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SostituzioneDiStrutturaToolStripMenuItem.Click, SostituzioneDiFinestraToolStripMenuItem.Click, SostituzioneDiCoperturaToolStripMenuItem.Click
         On Error Resume Next
         Dim mSost As New Certificazione.Sostituzione
-        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiStruttura
+        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
         If sender Is SostituzioneDiCoperturaToolStripMenuItem Then
-            mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiCopertura
-            mSost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaCopertura
+            mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
+            mSost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
         End If
         mSost.CambiaArea = True
         ' A default note is written only for the first intervention of a scenario opened from the
         ' interactive map.
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Select Case Scenario.TipoDiIntervento
-                Case Certificazione.Scenario.E_TIPO_REN.ISTAT
+                Case Certificazione.Scenario.E_TIPO_REN.REN1
                     Scenario.Note = "Intervento trainante di isolamento termico delle strutture opache come previsto dall’Art 119 comma 1a) - Legge 77/2020. L’isolamento delle strutture ha incidenza superiore al 25% della superficie disperdente dell’edificio e il materiale isolante utilizzato rispetta i requisiti richiesti dai Criteri Ambientali Minimi"
-                Case Certificazione.Scenario.E_TIPO_REN.SUPERBONUS
+                Case Certificazione.Scenario.E_TIPO_REN.REN2
                     'Note dell’Intervento
                     Scenario.Note = "Intervento trainato di sostituzione dei serramenti previsto dall'Art 119 comma 3) - Legge 77/2020, se eseguito congiuntamente ad almeno uno degli interventi di cui al comma 1 dell'Art 119 - Legge 77/2020"
             End Select
@@ -355,11 +355,11 @@ Partial Public Class frmConfronta_Scenario
         ' The new entry inherits the structure type of the entry in the editor, but only if that
         ' entry is a structure replacement. The window item forces a window structure only when
         ' SuperBonus is active.
-        If CtrConfrontaIntervento1.Sostituzione IsNot Nothing AndAlso CtrConfrontaIntervento1.Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiStruttura Then
+        If CtrConfrontaIntervento1.Sostituzione IsNot Nothing AndAlso CtrConfrontaIntervento1.Sostituzione.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
             'TIPO DI STRUTTURA
             mSost.TipoStruttura = CtrConfrontaIntervento1.Sostituzione.TipoStruttura
             If sender Is SostituzioneDiFinestraToolStripMenuItem AndAlso Archivi.ClGlobal.prog.SuperBonus Then
-                mSost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaFinestra
+                mSost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
             End If
             CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
         End If
@@ -377,8 +377,8 @@ Partial Public Class frmConfronta_Scenario
             CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
         End If
         Dim mSost As New Certificazione.Sostituzione
-        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneSchermo
-        mSost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaFinestra
+        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
+        mSost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Scenario.Note = "Intervento di installazione di pellicole solari"
         End If
@@ -394,8 +394,8 @@ Partial Public Class frmConfronta_Scenario
             CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
         End If
         Dim mSost As New Certificazione.Sostituzione
-        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneSchermoMobile
-        mSost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaFinestra
+        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
+        mSost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Scenario.Note = "Intervento trainato di installazione di schermature solari previsto dall'Art 119 comma 3) - Legge 77/2020, se eseguito congiuntamente ad almeno uno degli interventi di cui al comma 1 dell'Art 119 - Legge 77/2020"
         End If
@@ -409,8 +409,8 @@ Partial Public Class frmConfronta_Scenario
     Private Sub ChiusureOscurantiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChiusureOscurantiToolStripMenuItem.Click
         On Error Resume Next
         Dim mSost As New Certificazione.Sostituzione
-        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneChiusureOscuranti
-        mSost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.StrutturaFinestra
+        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
+        mSost.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
         Scenario.Sostituzioni.Add(mSost)
         Mostra()
         ListView1.Items(ListView1.Items.Count - 1).Selected = True
@@ -426,13 +426,13 @@ Partial Public Class frmConfronta_Scenario
     Private Sub Selezionato_Sostituzione_Generazione_2014(GUID_CT_Da_Sostituire As String)
         On Error Resume Next
         Dim mSost As New Certificazione.Sostituzione
-        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneDiGeneratore
+        mSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
         mSost.GUIDCentraleDaSostuire = GUID_CT_Da_Sostituire
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Select Case Scenario.TipoDiIntervento
-                Case Certificazione.Scenario.E_TIPO_REN.MOTORE
+                Case Certificazione.Scenario.E_TIPO_REN.REN3
                     Scenario.Note = "Intervento trainante sulle parti comuni degli edifici per la sostituzione degli impianti di climatizzazione invernale esistenti con impianti centralizzati per il riscaldamento, il raffrescamento o la fornitura di acqua calda sanitaria (Art 119 comma 1b) - Legge 77/2020) o sugli edifici unifamiliari o sulle unità immobiliari situate all’interno di edifici plurifamiliari che siano funzionalmente indipendenti e dispongano di uno o più accessi autonomi dall’esterno per la sostituzione degli impianti di climatizzazione invernale esistenti con impianti per il riscaldamento, il raffrescamento o la fornitura di acqua calda sanitaria  (Art 119 comma 3) - Legge 77/2020)"
-                Case Certificazione.Scenario.E_TIPO_REN.CLIMA
+                Case Certificazione.Scenario.E_TIPO_REN.REN4
                     Scenario.Note = "Intervento di sostituzione del generatore di raffrescamento"
             End Select
         End If

@@ -9,13 +9,13 @@ Partial Public Class frmConfronta_Scenario
         ' interactive-map flag across before the list changes.
         If CtrConfrontaIntervento1.Sostituzione IsNot Nothing Then CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
 
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CAMBIATE_VALVOLE_REGOLAZIONE) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CAMBIATE_VALVOLE_REGOLAZIONE
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
 
         ' A new GUID in each file name keeps each valve-regulation intervention's XML separate in
         ' the temp folder.
@@ -45,13 +45,13 @@ Partial Public Class frmConfronta_Scenario
         On Error Resume Next
         If CtrConfrontaIntervento1.Sostituzione IsNot Nothing Then CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
 
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATA_Contabilizzazione_e_termoregolazione) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATA_Contabilizzazione_e_termoregolazione
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
 
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Scenario.Note = "Intervento di installazione di un sistema di contabilizzazione del calore"
@@ -100,7 +100,7 @@ Partial Public Class frmConfronta_Scenario
         On Error Resume Next
 
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUZIONE_UTA
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
         ss.GUIDCentraleDaSostuire = guidUTA
 
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
@@ -153,7 +153,7 @@ Partial Public Class frmConfronta_Scenario
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
         ' Both services get this Tipo; the service is told apart by which of GUIDSI_H_DaSostituire
         ' or GUIDSI_C_DaSostituire is set.
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUZIONE_Pompe_di_circolazione_per_il_riscaldamento
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
         ss.DescPrima = nomeSI
         If h Then
             ss.GUIDSI_H_DaSostituire = datiSI.Item1
@@ -197,18 +197,18 @@ Partial Public Class frmConfronta_Scenario
         ' Photovoltaic needs the solar module enabled. If it is not, the module cache check
         ' decides, and the method returns without adding anything when that check also refuses.
         If foto AndAlso Not Strumenti.Abilitazione.AbilitatoSolare(True) Then
-            If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.SolareFotovoltaicoConnessoAllaRete, False) Then
+            If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then
                 Exit Sub
             End If
         End If
 
         Dim s As New TERMOLOG.Archivi.Certificazione.Sostituzione
         ' Thermal and photovoltaic share Tipo SolareTermico; only SottoTipo tells them apart.
-        s.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermico
+        s.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
         If foto Then
-            s.SottoTipo = Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.SolareFotovoltaico
+            s.SottoTipo = Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.SolareFoto
         Else
-            s.SottoTipo = Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.SolareTermico
+            s.SottoTipo = Archivi.Certificazione.Sostituzione.E_SOTTOTIPO.SolareTermo
         End If
 
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
@@ -233,7 +233,7 @@ Partial Public Class frmConfronta_Scenario
         On Error Resume Next
         If CtrConfrontaIntervento1.Sostituzione IsNot Nothing Then CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
 
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VENTILAZIONE) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
@@ -280,7 +280,7 @@ Partial Public Class frmConfronta_Scenario
         End If
 
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VENTILAZIONE
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
         ss.GUIDZONA = guid
 
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
@@ -299,13 +299,13 @@ Partial Public Class frmConfronta_Scenario
         On Error Resume Next
         If CtrConfrontaIntervento1.Sostituzione IsNot Nothing Then CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
 
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLA_BUILDING_AUTOMATION) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLA_BUILDING_AUTOMATION
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
 
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Scenario.Note = "Intervento di installazione di sistemi di building-automation nelle unità abitative congiuntamente o indipendentemente dagli interventi di sostituzione di impianti di climatizzazione invernale"
@@ -340,13 +340,13 @@ Partial Public Class frmConfronta_Scenario
             Exit Sub
         End If
 
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallaSerraSolare) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
 
         ss = New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallaSerraSolare
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
         Scenario.Sostituzioni.Add(ss)
 
         Mostra()
@@ -463,13 +463,13 @@ Partial Public Class frmConfronta_Scenario
             End If
         End If
 
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATO_RELAMPING_Del_Sistema_di_Illuminazione) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
 
         Dim ss As New TERMOLOG.Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATO_RELAMPING_Del_Sistema_di_Illuminazione
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
 
         If pDaMappaInterattiva AndAlso Scenario.Sostituzioni.Count = 0 Then
             Scenario.Note = "Intervento di relamping dell'impianto di illuminazione"
@@ -505,7 +505,7 @@ Partial Public Class frmConfronta_Scenario
 
     Private Sub Selezionato_Zona_Schedule(guidZONA As String)
         On Error Resume Next
-        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATO_Schedulation) Then
+        If Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
@@ -520,7 +520,7 @@ Partial Public Class frmConfronta_Scenario
         ' one.
         Dim zonaGiàInScenario As New List(Of String)
         For Each s As Archivi.Certificazione.Sostituzione In Scenario.Sostituzioni
-            If s.Tipo <> Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATO_Schedulation Then Continue For
+            If s.Tipo <> Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING Then Continue For
             zonaGiàInScenario.Add(s.GUIDZONA)
         Next
 
@@ -534,7 +534,7 @@ Partial Public Class frmConfronta_Scenario
                 If zonaGiàInScenario.Contains(ZT.GUIDZona) Then Continue For
 
                 ss = New Archivi.Certificazione.Sostituzione
-                ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATO_Schedulation
+                ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                 ss.DescDopo = "Schedule: " & ZT.Nome
                 ss.GUIDZONA = ZT.GUIDZona
 
@@ -555,7 +555,7 @@ Partial Public Class frmConfronta_Scenario
                 If zonaGiàInScenario.Contains(ZT.GUIDZona) Then Continue For
 
                 ss = New Archivi.Certificazione.Sostituzione
-                ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLATO_Schedulation
+                ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                 ss.DescDopo = "Schedule: " & ZT.Nome
                 ss.GUIDZONA = ZT.GUIDZona
 

@@ -17,68 +17,68 @@ Partial Public Class frmConfronta_Scenario
         Me.pDaMappaInterattiva = daMappaInterattiva
         setCombo(scenario)
         Select Case scenario
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Ingrandimento_Edificio
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
                 Select Case sostituzione
                     ' The same option value opens different menu items depending on the category:
                     ' Sostituzione_struttura opens the structure item here but the window item
                     ' under Fuori_applicabilità_EPBR.
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_struttura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                         SostituzioneDiStrutturaToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_copertura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                         SostituzioneDiCoperturaToolStripMenuItem.PerformClick()
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Fuori_applicabilità_EPBR
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
                 Select Case sostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_struttura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                         SostituzioneDiFinestraToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_pellicole
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                         PellicoleSolariToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installazione_schermature_mobili
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                         SchermatureMobiliToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installazione_chiusure_oscuranti
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                         ChiusureOscurantiToolStripMenuItem.PerformClick()
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Prestazione_energetica_stagionale_e_o_dell_impianto
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                 Select Case sostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         SostituzioneDiGeneratoreHToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Inserimento_regolazione
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                         RegolatoreDiZonaToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_pompe_circ1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         SostituzionePompeCircolazioneHToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_UTA1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         SostituzioneUTAHToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Inserimento_ContabilizzazioneCOND
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                         ContabilizzazioneToolStripMenuItem.PerformClick()
                     ' These options, and Intervento_altro further down, have no branch body, so
                     ' choosing them adds no intervention.
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_pellicole
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installazione_schermature_mobili
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Prestazione_energetica_globale_dell_impianto
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                 Select Case sostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         SostituzioneDiGeneratoreCToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_pompe_circ1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         SostituzionePompeCircolazioneCToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_UTA1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         SostituzioneUTACToolStripMenuItem.PerformClick()
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Riqualificazione_impianti_illuminazione
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
                 Select Case sostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_Impianti
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                         InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_relamping
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                         RelampingDelSistemaDiIlluminazioneToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installazione_BACS
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                         BACSToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installazione_colonnine_ricarica
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                         ColonninaDiRicaricaToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneBarriereArchitettoniche
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                         BarriereArchitettonicheToolStripMenuItem.PerformClick()
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Intervento_altro
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Installazioni_sistemi_FV
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
                 ' Any positive option value opens the solar panel item; zero or a negative value
                 ' opens the photovoltaic one.
                 If sostituzione > 0 Then
@@ -87,9 +87,9 @@ Partial Public Class frmConfronta_Scenario
                     PannelloFotovoltaicoToolStripMenuItem.PerformClick()
                 End If
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Riqualificazione_impianti_LED
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.DINAMICO
                 ProfiloDusoOrarioToolStripMenuItem.PerformClick()
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Intervento_altro
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO
 
         End Select
     End Sub
@@ -104,33 +104,33 @@ Partial Public Class frmConfronta_Scenario
         Me.pDaMappaInterattiva = daMappaInterattiva
         setCombo(scenario)
         Select Case scenario
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Prestazione_energetica_stagionale_e_o_dell_impianto
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                 Select Case sostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Selezionato_Sostituzione_Generazione_2014(CStr(tag))
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_pompe_circ1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         ' Passes True in the seasonal branch and False in the global branch below;
                         ' otherwise the two calls are the same.
                         Selezionato_Sostituzione_Pompe(CType(tag, Tuple(Of String, Integer, Double)), text, True)
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_UTA1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         Selezionato_Sostituzione_UTA(CStr(tag), text)
 
                 End Select
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Prestazione_energetica_globale_dell_impianto
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                 Select Case sostituzione
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratore
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Selezionato_Sostituzione_Generazione_2014(CStr(tag))
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_pompe_circ1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                         Selezionato_Sostituzione_Pompe(CType(tag, Tuple(Of String, Integer, Double)), text, False)
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione_UTA1
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                         Selezionato_Sostituzione_UTA(CStr(tag), text)
 
                 End Select
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Riqualificazione_impianti_LED
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.DINAMICO
                 Selezionato_Zona_Schedule(CStr(tag))
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Intervento_altro
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO
                 Selezionato_TIPO_PROGETTO(CStr(tag))
         End Select
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class frmConfronta_Scenario
             CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
         End If
         Dim ss As New Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Installazione_colonnine_ricarica
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
         ' The note is written only for the first intervention. This check must run before Add, or
         ' the count is never zero.
         If Scenario.Sostituzioni.Count = 0 Then
@@ -171,7 +171,7 @@ Partial Public Class frmConfronta_Scenario
             CtrConfrontaIntervento1.daMappaInterattiva = pDaMappaInterattiva
         End If
         Dim ss As New Archivi.Certificazione.Sostituzione
-        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.InstallazioneBarriereArchitettoniche
+        ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
         ' Same first-intervention rule as above: the note is set only while the list is still
         ' empty.
         If Scenario.Sostituzioni.Count = 0 Then
@@ -215,7 +215,7 @@ Partial Public Class frmConfronta_Scenario
 
             ' Without the module, return before anything changes, so neither the buttons nor the
             ' scenario are touched.
-            If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.REN_SISMABONUS, True) Then Return
+            If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.BonusFiscali, True) Then Return
 
             ' For this type ButtonX2 replaces ButtonX1, and its tag holds a video address instead
             ' of a document name.
@@ -267,11 +267,11 @@ Partial Public Class frmConfronta_Scenario
 
         ' Only one Intervento_altro per scenario. A second one shows a message and adds nothing,
         ' though the buttons set above are already updated.
-        If ((Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Intervento_altro))) Then
+        If ((Scenario.HaSostituzioneDi(Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE))) Then
             MsgBox(My.Resources.Intervento_non_permesso_hai_gi0, MsgBoxStyle.Information, My.Resources.Attenzione)
         Else
             Dim ss As New Archivi.Certificazione.Sostituzione
-            ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Intervento_altro
+            ss.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
             ' The chosen text is kept as the entry's description, so it is what the list shows for
             ' this intervention.
             ss.DescDopo = tipo

@@ -98,7 +98,7 @@ Partial Public Class frmConfronta_Scenario
         '-------------------------------------------------------------
         Scenario = New Certificazione.Scenario(pGUID_UI_o_EDIFICIO_o_EI, ClGlobal.folderTemp)
 
-        Scenario.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_Termici
+        Scenario.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN1
         Scenario.ScenarioScelto192_IncludiAPE90 = True
 
         ' The detail panel starts collapsed; the padding applies once it is shown.
@@ -244,14 +244,14 @@ Partial Public Class frmConfronta_Scenario
             ' SOLO_H and HC units go to the heating side; SOLO_C units go only to the cooling menu
             ' and ctrSelezione, never to ctrSelezioneSB; any other service value is added to no
             ' menu.
-            If obj.Servizio = cl_UTA.E_SERVIZIO_UTA.SOLO_H OrElse obj.Servizio = cl_UTA.E_SERVIZIO_UTA.HC Then
+            If obj.Servizio = cl_UTA.E_SERVIZIO_UTA.H OrElse obj.Servizio = cl_UTA.E_SERVIZIO_UTA.HC Then
                 SostituzioneUTAHToolStripMenuItem.DropDownItems.Add(miomenu_CT)
                 ctrSelezione.AddUtaH(miomenu_CT.Text, miomenu_CT.Tag)
                 If Not IsNothing(ctrSelezioneSB) Then
                     ctrSelezioneSB.AddUtaH(miomenu_CT.Text, miomenu_CT.Tag)
                 End If
 
-            ElseIf obj.Servizio = cl_UTA.E_SERVIZIO_UTA.SOLO_C Then
+            ElseIf obj.Servizio = cl_UTA.E_SERVIZIO_UTA.C Then
                 SostituzioneUTACToolStripMenuItem.DropDownItems.Add(miomenu_CT)
                 ctrSelezione.AddUtaC(miomenu_CT.Text, miomenu_CT.Tag)
 
@@ -314,21 +314,21 @@ Partial Public Class frmConfronta_Scenario
         Dim nrIniz_REN5 As String = IIf(PrendeIniziali, "REN 5: ", "")
         Dim nrIniz_REN6 As String = IIf(PrendeIniziali, "REN 6: ", "")
 
-        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN1 & My.Resources.confronta_ren1, Certificazione.Scenario.E_TIPO_REN.REN_Termici, ""))
-        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN2 & My.Resources.confronta_ren2, Certificazione.Scenario.E_TIPO_REN.REN_SostGeneratore_Solo, ""))
-        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN3 & My.Resources.confronta_ren3, Certificazione.Scenario.E_TIPO_REN.REN_SostGeneratoe_PannelliServizio, ""))
-        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN4 & My.Resources.confronta_ren4, Certificazione.Scenario.E_TIPO_REN.REN_SostGeneratoe_PannelliSolare, ""))
-        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN5 & My.Resources.confronta_ren5, Certificazione.Scenario.E_TIPO_REN.REN_Contabilizzazione, ""))
-        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN6 & My.Resources.confronta_ren6, Certificazione.Scenario.E_TIPO_REN.REN_BACS, ""))
+        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN1 & My.Resources.confronta_ren1, Certificazione.Scenario.E_TIPO_REN.REN1, ""))
+        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN2 & My.Resources.confronta_ren2, Certificazione.Scenario.E_TIPO_REN.REN2, ""))
+        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN3 & My.Resources.confronta_ren3, Certificazione.Scenario.E_TIPO_REN.REN3, ""))
+        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN4 & My.Resources.confronta_ren4, Certificazione.Scenario.E_TIPO_REN.REN4, ""))
+        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN5 & My.Resources.confronta_ren5, Certificazione.Scenario.E_TIPO_REN.REN5, ""))
+        cmbREN.Items.Add(New clElementoCombo(nrIniz_REN6 & My.Resources.confronta_ren6, Certificazione.Scenario.E_TIPO_REN.REN6, ""))
 
         If prog.isDinamico Then
             ' The pump entry carries no REN prefix and is listed only for dynamic projects,
             ' matching the pump panel shown at the same condition further down.
-            cmbREN.Items.Add(New clElementoCombo(My.Resources.confronta_ren9, Certificazione.Scenario.E_TIPO_REN.REN_SostituzionePompe, ""))
+            cmbREN.Items.Add(New clElementoCombo(My.Resources.confronta_ren9, Certificazione.Scenario.E_TIPO_REN.DINAMICO, ""))
         End If
 
         If prog.SuperBonusCertificatore Then
-            cmbREN.Items.Add(New clElementoCombo("progetto", Certificazione.Scenario.E_TIPO_REN.REN_PROGETTO, ""))
+            cmbREN.Items.Add(New clElementoCombo("progetto", Certificazione.Scenario.E_TIPO_REN.PROGETTO, ""))
         End If
 
         ' Display and value come from the Text and Id members of clElementoCombo, so Id holds the
@@ -338,7 +338,7 @@ Partial Public Class frmConfronta_Scenario
 
         ' Called with REN_Termici, the same type assigned to Scenario.TipoDiIntervento above, so
         ' the combo and the scenario start in agreement.
-        Call setCombo(Certificazione.Scenario.E_TIPO_REN.REN_Termici)
+        Call setCombo(Certificazione.Scenario.E_TIPO_REN.REN1)
         chkScenarioScelto192_IncludiAPE90.Text = My.Resources.Includi_nel_certificato
         ToolTip1.SetToolTip(chkScenarioScelto192_IncludiAPE90, My.Resources.Clicca_per_includere_questo_sc)
 
@@ -351,12 +351,12 @@ Partial Public Class frmConfronta_Scenario
         'Schermatura mobile vetrate fissata
         '-------------------------------
         'TOLTA SCHERMATURA VETRATO
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_Termici, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RIMOZIONE_VETRATO_FISSATO).Visible = False
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN1, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE).Visible = False
 
         '----------------
         'UNITA' PER META
         '----------------
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_Termici, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UNITA_IMMOBILIARE_META).Visible = prog.SuperBonus
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN1, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR).Visible = prog.SuperBonus
 
         '-------------
         'PER PROFILI ORARI
@@ -364,7 +364,7 @@ Partial Public Class frmConfronta_Scenario
         ProfiloDusoOrarioToolStripMenuItem.Visible = prog.isDinamico
 
         ' The pump panel is shown only for dynamic projects, in line with the pump combo entry.
-        ctrSelezione.Pannello(Certificazione.Scenario.E_TIPO_REN.REN_SostituzionePompe).Visible = prog.isDinamico
+        ctrSelezione.Pannello(Certificazione.Scenario.E_TIPO_REN.DINAMICO).Visible = prog.isDinamico
 
 
         '----------------------------
@@ -374,14 +374,14 @@ Partial Public Class frmConfronta_Scenario
         ' The menu item and the selector entry use the same expression so they stay in step:
         ' SuperBonus always shows them, otherwise they appear only when the project is neither
         ' dynamic nor Lombardia.
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_Contabilizzazione, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLAZIONE_IMPIANTO_VENTILAZIONE).Visible = ((Not (prog.isDinamico OrElse prog.IsLombardia)) OrElse prog.SuperBonus)
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN5, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA).Visible = ((Not (prog.isDinamico OrElse prog.IsLombardia)) OrElse prog.SuperBonus)
 
         '----------
         'SISTEMI BACS
         '-------------------------
         BACSToolStripMenuItem.Visible = Not prog.IsLombardia OrElse prog.SuperBonus
         ' BACS follows the same pairing: hidden only for Lombardia projects outside SuperBonus.
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_Contabilizzazione, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLAZIONE_SISTEMA_CONTROLLO).Visible = Not prog.IsLombardia OrElse prog.SuperBonus
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN5, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING).Visible = Not prog.IsLombardia OrElse prog.SuperBonus
 
         '-----------
         'super bonus
@@ -389,9 +389,9 @@ Partial Public Class frmConfronta_Scenario
         'COLONNINE E BARRIERE ARCHITETTONICHE
         '---------------------------------
         ColonninaDiRicaricaToolStripMenuItem.Visible = prog.SuperBonus
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_Contabilizzazione, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.INSTALLAZIONE_COLONNINA_DI_RICARICA).Visible = prog.SuperBonus
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN5, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA).Visible = prog.SuperBonus
         BarriereArchitettonicheToolStripMenuItem.Visible = prog.SuperBonus
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_Contabilizzazione, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ELIMINAZIONE_BARRIERE_ARCHITETTONICHE).Visible = prog.SuperBonus
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN5, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE).Visible = prog.SuperBonus
 
         '-------------
         'PROGETTO
@@ -403,13 +403,13 @@ Partial Public Class frmConfronta_Scenario
         AltroProgettoToolStripMenuItem.Visible = prog.SuperBonusCertificatore
         ' The project panel follows the same flag as the "progetto" combo entry and the project
         ' menu items.
-        ctrSelezione.Pannello(Certificazione.Scenario.E_TIPO_REN.REN_PROGETTO).Visible = prog.SuperBonusCertificatore
+        ctrSelezione.Pannello(Certificazione.Scenario.E_TIPO_REN.PROGETTO).Visible = prog.SuperBonusCertificatore
 
         '--------
         'unita' di ricircolo ACS
         '------------------------------
 
-        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.REN_PROGETTO, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RICIRCOLO).Visible = (Not (edificio.CENTRALIZZATO_Riscaldamento))
+        ctrSelezione(Certificazione.Scenario.E_TIPO_REN.PROGETTO, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE).Visible = (Not (edificio.CENTRALIZZATO_Riscaldamento))
 
         '------------
         'IMPOSTO LE SOSTITUZIONI VISIBILI NEI PANNELLI DA APRIRE

@@ -62,7 +62,7 @@ Partial Public Class frmConfronta_Scenario
         btnNuovo.DropDownItems.Clear()
         Select Case getCombo()
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Involucro
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
                 ' Without SuperBonus this category has a single entry, so the arrow is hidden.
                 btnNuovo.ShowDropDownArrow = ClGlobal.prog.SuperBonus
                 btnNuovo.DropDownItems.Add(SostituzioneDiStrutturaToolStripMenuItem)
@@ -72,7 +72,7 @@ Partial Public Class frmConfronta_Scenario
                 SostituzioneDiStrutturaToolStripMenuItem.Enabled = True
                 SostituzioneDiCoperturaToolStripMenuItem.Enabled = ClGlobal.prog.SuperBonus
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Serramenti
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(SostituzioneDiFinestraToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(PellicoleSolariToolStripMenuItem)
@@ -83,7 +83,7 @@ Partial Public Class frmConfronta_Scenario
                 SchermatureMobiliToolStripMenuItem.Enabled = True
                 ChiusureOscurantiToolStripMenuItem.Enabled = True
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.ImpiantoTermico
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(SostituzioneDiGeneratoreHToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RegolatoreDiZonaToolStripMenuItem)
@@ -96,7 +96,7 @@ Partial Public Class frmConfronta_Scenario
                 SostituzioneUTAHToolStripMenuItem.Enabled = True
                 ContabilizzazioneToolStripMenuItem.Enabled = True
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Raffrescamento
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(SostituzioneDiGeneratoreCToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(SostituzionePompeCircolazioneCToolStripMenuItem)
@@ -106,7 +106,7 @@ Partial Public Class frmConfronta_Scenario
                 SostituzioneUTACToolStripMenuItem.Enabled = True
 
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Illuminazione
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RelampingDelSistemaDiIlluminazioneToolStripMenuItem)
@@ -119,19 +119,19 @@ Partial Public Class frmConfronta_Scenario
                 ColonninaDiRicaricaToolStripMenuItem.Enabled = True
                 BarriereArchitettonicheToolStripMenuItem.Enabled = True
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.ERS
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(PannelloSolareToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(PannelloFotovoltaicoToolStripMenuItem)
                 PannelloFotovoltaicoToolStripMenuItem.Enabled = True
                 PannelloSolareToolStripMenuItem.Enabled = True
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Acqua_Calda_Sanitaria
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.DINAMICO
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(ProfiloDusoOrarioToolStripMenuItem)
                 ProfiloDusoOrarioToolStripMenuItem.Enabled = True
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Ques15
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO
                 btnNuovo.ShowDropDownArrow = True
                 btnNuovo.DropDownItems.Add(DemolizioneToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RistrutturazioneToolStripMenuItem)
@@ -386,64 +386,64 @@ Partial Public Class frmConfronta_Scenario
             Dim Elemento As New ListViewItem(Sostituzione.TestoSostituzione)
 
             Select Case Sostituzione.Tipo
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneInfisso, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneInfisso_Beps
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
                     Elemento.Group = ListView1.Groups("I")
                     Elemento.ImageIndex = 0
                     btnSpotlight.Visible = True
                     ' The add button appears only for window interventions in an envelope
                     ' scenario, and its Tag keeps the type of the last such intervention.
-                    If Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Involucro Then
+                    If Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1 Then
                         btnAggiungiIntervento.Visible = True
                         btnAggiungiIntervento.Tag = Sostituzione.Tipo
                     End If
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PellicolaSolare
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                     Elemento.Group = ListView1.Groups("S")
                     Elemento.ImageIndex = 1
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneUTA
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                     Elemento.Group = ListView1.Groups("R")
                     Elemento.ImageIndex = 2
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.etv_BACS
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
                     Elemento.Group = ListView1.Groups("E")
                     Elemento.ImageIndex = 6
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.IntVeMecc
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     Elemento.Group = ListView1.Groups("P")
                     Elemento.ImageIndex = 3
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RelampingSistIlluminazione
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                     Elemento.Group = ListView1.Groups("V")
                     Elemento.ImageIndex = 5
                 Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Relamping
                     Elemento.Group = ListView1.Groups("L")
                     Elemento.ImageIndex = 7
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Demolizione
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING
                     Elemento.Group = ListView1.Groups("D")
                     Elemento.ImageIndex = 13
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneGeneratoreC
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                     Elemento.Group = ListView1.Groups("C")
                     Elemento.ImageIndex = 11
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ProfilodiUsoOrario
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                     Elemento.Group = ListView1.Groups("PS")
                     Elemento.ImageIndex = 10
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.PannelloSolare
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                     Elemento.Group = ListView1.Groups("SM")
                     Elemento.ImageIndex = 9
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Contabilizzazione
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                     Elemento.Group = ListView1.Groups("CO")
                     Elemento.ImageIndex = 21
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SerraSolare
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                     Elemento.Group = ListView1.Groups("SC")
                     Elemento.ImageIndex = 8
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.REQUISITI_15
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                     Elemento.Group = ListView1.Groups("U")
                     Elemento.ImageIndex = 12
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BarriereArchitettonicheArt15
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                     Elemento.Group = ListView1.Groups("B")
                     Elemento.ImageIndex = 14
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonnineDiRicarica
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                     Elemento.Group = ListView1.Groups("F")
                     Elemento.ImageIndex = 15
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Varie
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
                     Elemento.Group = ListView1.Groups("VAR")
                     ' The text checks run in this order, so a text that has both "demolizione" and
                     ' "centralizzato" takes the demolition icon.
@@ -461,7 +461,7 @@ Partial Public Class frmConfronta_Scenario
                         End If
                     End If
 
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ProgettazioneDiBaseAvanzata
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                     Elemento.Group = ListView1.Groups("BA")
                     Elemento.ImageIndex = 20
             End Select

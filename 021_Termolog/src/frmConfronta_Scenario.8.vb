@@ -29,20 +29,20 @@ Partial Public Class frmConfronta_Scenario
             Select Case nuovaSost.TipoStruttura
 
 
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Vetri
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                     tipoFoto = 1
 
                 ' All opaque structures share category 2, so a wall and a roof count as duplicates
                 ' of each other.
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura,
-                     Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto,
-                     Certificazione.Sostituzione.E_TIPO_STRUTTURAS.porta, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA,
+                     Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO,
+                     Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA, Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                     tipoFoto = 2
 
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Terreno
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                     tipoFoto = 3
 
-                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_Termico
+                Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                     tipoFoto = 4
             End Select
 
@@ -53,39 +53,39 @@ Partial Public Class frmConfronta_Scenario
                 If i <> nNUOVA Then
                     If sost.Tipo = 0 And sost.IdDopo = 0 Then
                         Select Case sost.TipoStruttura
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Vetri
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                 tipoPrec = 1
                                 stringaMSG = "un elemento trasparente [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Parete
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                                 tipoPrec = 2
                                 stringaMSG = "una parete [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Copertura
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                                 tipoPrec = 2
                                 stringaMSG = "una copertura [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                                 tipoPrec = 2
                                 stringaMSG = "un pavimento [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Soffitto
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                                 tipoPrec = 2
                                 stringaMSG = "un soffitto [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.porta
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                                 tipoPrec = 2
                                 stringaMSG = "una porta [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
                                 tipoPrec = 2
                                 stringaMSG = "un cassonetto [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Terreno
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                                 tipoPrec = 3
                                 stringaMSG = "una struttura verso il terreno [" & sost.DescPrima & "]."
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponte_Termico
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
                                 tipoPrec = 4
                                 stringaMSG = "un ponte termico [" & sost.DescPrima & "]."
 
@@ -308,11 +308,11 @@ Partial Public Class frmConfronta_Scenario
         Dim newSpot As ArchivioSpotLights = ArchivioSpotLights.CaricaArchivio(Programma.Nome_FileSpotlights)
         ' Creates the tour's archive entry if it is missing, so Visto can be queried and the entry
         ' saved.
-        If Not newSpot.ContainsKey(ArchivioSpotLight.SPOT.Scenario_Struttura) Then newSpot.Add(New ArchivioSpotLight(ArchivioSpotLight.SPOT.Scenario_Struttura))
+        If Not newSpot.ContainsKey(ArchivioSpotLight.SPOT.Confronta_Sostituzione_Struttura) Then newSpot.Add(New ArchivioSpotLight(ArchivioSpotLight.SPOT.Confronta_Sostituzione_Struttura))
 
         ' The tour is queued only when it has not been seen yet or when the user asks for it. The
         ' archive is saved in either case.
-        If forza OrElse Not newSpot.Visto(ArchivioSpotLight.SPOT.Scenario_Struttura) Then
+        If forza OrElse Not newSpot.Visto(ArchivioSpotLight.SPOT.Confronta_Sostituzione_Struttura) Then
             SpotLights.AddRange(GetSpotlights_Struttura)
         End If
         ArchivioSpotLights.SalvaArchivio(Programma.Nome_FileSpotlights, newSpot)
@@ -332,7 +332,7 @@ Partial Public Class frmConfronta_Scenario
         sl.Add(s)
 
         s = New SpotLight(CtrConfrontaIntervento1.PanelStatoDiFatto)
-        s.Tag = ArchivioSpotLight.SPOT.Scenario_Struttura
+        s.Tag = ArchivioSpotLight.SPOT.Confronta_Sostituzione_Struttura
         s.Titolo = "Scegli la struttura dello stato di fatto" & vbNewLine &
                    "che vuoi migliorare"
         s.FontTitolo = New Font(clFont.Swis_Lt_BT, 35, FontStyle.Bold)
@@ -346,7 +346,7 @@ Partial Public Class frmConfronta_Scenario
         sl.Add(s)
 
         s = New SpotLight(CtrConfrontaIntervento1.cmbDopo)
-        s.Tag = ArchivioSpotLight.SPOT.Scenario_Struttura
+        s.Tag = ArchivioSpotLight.SPOT.Confronta_Sostituzione_Struttura
         s.Titolo = "Seleziona la" & vbNewLine &
             "struttura migliorata"
         s.FontTitolo = New Font(clFont.Swis_Lt_BT, 35, FontStyle.Bold)
@@ -357,7 +357,7 @@ Partial Public Class frmConfronta_Scenario
         sl.Add(s)
 
         s = New SpotLight(CtrConfrontaIntervento1.btnCreazioneRapida)
-        s.Tag = ArchivioSpotLight.SPOT.Scenario_Struttura
+        s.Tag = ArchivioSpotLight.SPOT.Confronta_Sostituzione_Struttura
         s.Titolo = "Usa le funzioni automatiche" & vbNewLine &
             "per creare rapidamente" & vbNewLine &
             "la nuova struttura"

@@ -450,7 +450,7 @@ Partial Class frmConfronta_Scenario
         resources.ApplyResources(Me.txtCostoFissoStrutture, "txtCostoFissoStrutture")
         Me.txtCostoFissoStrutture.Name = "txtCostoFissoStrutture"
         Me.txtCostoFissoStrutture.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Generico
-        Me.txtCostoFissoStrutture.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.CommercialeADueDecimali
+        Me.txtCostoFissoStrutture.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Euro
         Me.txtCostoFissoStrutture.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoFissoStrutture.ValoreMaxValidazione = 0R
         Me.txtCostoFissoStrutture.ValoreMinValidazione = 0R
@@ -477,7 +477,7 @@ Partial Class frmConfronta_Scenario
         Me.CtrConfrontaIntervento1.Name = "CtrConfrontaIntervento1"
         Me.CtrConfrontaIntervento1.Scenari = Nothing
         Me.CtrConfrontaIntervento1.Sostituzione = Nothing
-        Me.CtrConfrontaIntervento1.TipoREN = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.nessuno
+        Me.CtrConfrontaIntervento1.TipoREN = TERMOLOG.Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO
         '
         'btnChiudiPannello
         '

@@ -65,7 +65,7 @@ Partial Class frmConfronta_Sostituzione
         Me.CtrConfrontaIntervento1.Modificato = True
         Me.CtrConfrontaIntervento1.Name = "CtrConfrontaIntervento1"
         Me.CtrConfrontaIntervento1.Sostituzione = Nothing
-        Me.CtrConfrontaIntervento1.TipoREN = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.Nothing
+        Me.CtrConfrontaIntervento1.TipoREN = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO
         '
         'LinkLabelTutorial
         '

@@ -57,12 +57,12 @@ Partial Public Class frmDiagnosi
         TAB_Finta.Visible = False
         ' Each report button carries the service it covers in its Tag. Any code reading the Tag
         ' relies on this pairing, so a mismatch would link a button to the wrong service.
-        btnRelazione_RISC_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento
-        btnRelazione_ACS_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.ACS
-        btnRelazione_RAFF_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento
-        btnRelazione_VENT_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.Ventilazione
-        btnRelazione_ILL_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.Illuminazione
-        btnRelazione_TRA_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.Trasporto
+        btnRelazione_RISC_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.H
+        btnRelazione_ACS_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.W
+        btnRelazione_RAFF_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.C
+        btnRelazione_VENT_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.V
+        btnRelazione_ILL_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.L
+        btnRelazione_TRA_NOimpianto.Tag = Archivi.clDati.E_SINGOLO_SERVIZIO.T
         RibbonBarRelazione_RISC.Visible = True
         RibbonBarRelazione_ACS.Visible = True
         RibbonBarRelazione_RAFF.Visible = True
@@ -140,7 +140,7 @@ Partial Public Class frmDiagnosi
         ' Each "new scenario" entry carries its scenario type in Tag: rif for the main button and
         ' ren1 to ren6 for the sub-items. Any code that reads the Tag gets the type from here, so
         ' a button and its Tag must be changed together.
-        btnConfronta_Nuovo.Tag = Certificazione.Scenario.E_TIPO_REN.rif
+        btnConfronta_Nuovo.Tag = Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO
         InitButton(btnConfronta_NuovoREN1, My.Resources.Resources.confronta_ren1, Nothing, My.Resources.Resources.Crea_un_nuovo_scenario_di_tipo, DevComponents.DotNetBar.eImagePosition.Top)
         btnConfronta_NuovoREN1.Tag = Certificazione.Scenario.E_TIPO_REN.ren1
         InitButton(btnConfronta_NuovoREN2, My.Resources.Resources.confronta_ren2, Nothing, My.Resources.Resources.Crea_un_nuovo_scenario_di_tipo0, DevComponents.DotNetBar.eImagePosition.Top)
@@ -160,7 +160,7 @@ Partial Public Class frmDiagnosi
         InitButton(btnConfronta_Duplica, btnConfronta_Duplica.Text, Archivi.My.Resources.Resources.duplica_24, My.Resources.Resources.Duplica_lo_scenario_selezionat, DevComponents.DotNetBar.eImagePosition.Top)
         InitButton(btnConfronta_Modifica15459, btnConfronta_Modifica15459.Text, My.Resources.Resources.VAN_24, My.Resources.Resources.Modifica_i_dettagli_per_la_val, DevComponents.DotNetBar.eImagePosition.Top)
         ' The button image comes from the heating module icon rather than from a resource image.
-        InitButton(btnConfronta_EsportaRelx, "Crea progetto", Moduli.ImmagineModulo(Moduli.Modulo.Riscaldamento, True), "Crea un file di progetto a partire dallo scenario selezionato", DevComponents.DotNetBar.eImagePosition.Top)
+        InitButton(btnConfronta_EsportaRelx, "Crea progetto", Moduli.ImmagineModulo(Moduli.Modulo.Progettista, True), "Crea un file di progetto a partire dallo scenario selezionato", DevComponents.DotNetBar.eImagePosition.Top)
         InitButton(btnConfronta_Risultati, "Dettagli", Archivi.My.Resources.Resources.tabella_24, My.Resources.Resources.Strumenti_per_la_visualizzazio, DevComponents.DotNetBar.eImagePosition.Top)
         InitButton(btnConfronta_Calcola, btnConfronta_Calcola.Text, Archivi.My.Resources.Resources.calcola_24, My.Resources.Resources.Calcola_lo_scenario_selezionat, DevComponents.DotNetBar.eImagePosition.Top)
         InitButton(btnConfronta_Esporta, btnConfronta_Esporta.Text, Archivi.My.Resources.Resources.esporta_ape_24, My.Resources.Resources.Esporta_l_attestato_in_formato, DevComponents.DotNetBar.eImagePosition.Top)

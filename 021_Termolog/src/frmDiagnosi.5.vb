@@ -138,37 +138,37 @@ Partial Public Class frmDiagnosi
         End If
         ' This runs after the flag is set because ConfiguraPulsantePassaggio_SI_NO_Impianto picks
         ' the icon from the diagnosis flag.
-        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.RISC)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.H)
 
         btnRelazione_ACS_NOimpianto.Enabled = Not ProgettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013
         If ProgettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 = True Then
             Diagnosi.EdificioNonDotatoDiImpianto_ACS_2013 = True
         End If
-        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.ACS)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.W)
 
         btnRelazione_RAFF_NOimpianto.Enabled = Not ProgettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013
         If ProgettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = True Then
             Diagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 = True
         End If
-        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.RAFF)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.C)
 
         btnRelazione_VENT_NOimpianto.Enabled = Not ProgettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013
         If ProgettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = True Then
             Diagnosi.EdificioNonDotatoDiImpianto_VENT_2013 = True
         End If
-        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.VENT)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.V)
 
         btnRelazione_ILL_NOimpianto.Enabled = Not ProgettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013
         If ProgettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = True Then
             Diagnosi.EdificioNonDotatoDiImpianto_ILL_2013 = True
         End If
-        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.ILL)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.L)
 
         btnRelazione_TRA_NOimpianto.Enabled = Not ProgettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013
         If ProgettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = True Then
             Diagnosi.EdificioNonDotatoDiImpianto_TRA_2013 = True
         End If
-        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.TRA)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto(clDati.E_SINGOLO_SERVIZIO.T)
 
 
     End Sub
@@ -182,27 +182,27 @@ Partial Public Class frmDiagnosi
         Dim btn As DevComponents.DotNetBar.ButtonItem = Nothing
         Dim NomeEstesoServizio As String = ""
         Select Case SingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISC
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Si_NO = Diagnosi.EdificioNonDotatoDiImpianto_RISC_2013
                 btn = btnRelazione_RISC_NOimpianto
                 NomeEstesoServizio = My.Resources.Climatizzazione_invernale
-            Case clDati.E_SINGOLO_SERVIZIO.ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Si_NO = Diagnosi.EdificioNonDotatoDiImpianto_ACS_2013
                 btn = btnRelazione_ACS_NOimpianto
                 NomeEstesoServizio = My.Resources.Acqua_calda_sanitaria
-            Case clDati.E_SINGOLO_SERVIZIO.RAFF
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Si_NO = Diagnosi.EdificioNonDotatoDiImpianto_RAFF_2013
                 btn = btnRelazione_RAFF_NOimpianto
                 NomeEstesoServizio = My.Resources.Climatizzazione_estiva
-            Case clDati.E_SINGOLO_SERVIZIO.VENT
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 Si_NO = Diagnosi.EdificioNonDotatoDiImpianto_VENT_2013
                 btn = btnRelazione_VENT_NOimpianto
                 NomeEstesoServizio = My.Resources.Ventilazione_meccanica
-            Case clDati.E_SINGOLO_SERVIZIO.ILL
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 Si_NO = Diagnosi.EdificioNonDotatoDiImpianto_ILL_2013
                 btn = btnRelazione_ILL_NOimpianto
                 NomeEstesoServizio = My.Resources.Illuminazione1
-            Case clDati.E_SINGOLO_SERVIZIO.TRA
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 Si_NO = Diagnosi.EdificioNonDotatoDiImpianto_TRA_2013
                 btn = btnRelazione_TRA_NOimpianto
                 NomeEstesoServizio = My.Resources.Trasporto_persone_o_cose

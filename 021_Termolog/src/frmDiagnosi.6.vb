@@ -41,7 +41,7 @@ Partial Public Class frmDiagnosi
         Me.CtrBolletteEl.ShowToolbar = False
 
 
-        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.GAS) Then
+        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale) Then
             Me.CtrBolletteGas = New ctrBollette
             Me.CtrBolletteGas.ShowToolbar = False
         End If
@@ -66,7 +66,7 @@ Partial Public Class frmDiagnosi
             Me.CtrBolletteOlio.ShowToolbar = False
         End If
 
-        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO_raffreddamento) Then
+        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento) Then
             Me.CtrBolletteTelerisc = New ctrBollette
             Me.CtrBolletteTelerisc.ShowToolbar = False
         End If
@@ -81,12 +81,12 @@ Partial Public Class frmDiagnosi
             Me.CtrBolletteBiomassaLiq.ShowToolbar = False
         End If
 
-        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.RIFIUTO_SOLIDO_URBANO) Then
+        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani) Then
             Me.CtrBolletteRifiuti = New ctrBollette
             Me.CtrBolletteRifiuti.ShowToolbar = False
         End If
 
-        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO_freecooling) Then
+        If combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento) Then
             Me.CtrBolletteTeleraff = New ctrBollette
             Me.CtrBolletteTeleraff.ShowToolbar = False
         End If
@@ -162,13 +162,13 @@ Partial Public Class frmDiagnosi
             Select Case i
                 Case 0
                     NodeX.Text = "Gas"
-                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.GAS
+                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
                 Case 1
                     NodeX.Text = "Biomassa"
                     DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
                 Case 2
                     NodeX.Text = "Energia elettrica"
-                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA
+                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
                 Case 3
                     NodeX.Text = "Gasolio"
                     DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.GASOLIO
@@ -180,7 +180,7 @@ Partial Public Class frmDiagnosi
                     DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                 Case 6
                     NodeX.Text = "Teleriscaldamento"
-                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO_raffreddamento
+                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento
                 Case 7
                     NodeX.Text = "Carbone"
                     DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.CARBONE
@@ -189,13 +189,13 @@ Partial Public Class frmDiagnosi
                     DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_o_GASSOSA
                 Case 9
                     NodeX.Text = "RSU"
-                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.RIFIUTO_SOLIDO_URBANO
+                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                 Case 10
                     NodeX.Text = "Teleraffrescamento"
-                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO_freecooling
+                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento
                 Case 11
                     NodeX.Text = "Inventario energetico"
-                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.NESSUNA
+                    DentroCategoria = Archivi.clCombustibile.E_CATEGORIA.Altro
             End Select
 
             nome_combustibile = ""
@@ -244,16 +244,16 @@ Partial Public Class frmDiagnosi
         Me.AdvTree1.Columns(0).Width.Absolute = Me.AdvTree1.Width - Me.AdvTree1.Columns(1).Width.Absolute - Me.AdvTree1.Columns(2).Width.Absolute - 4
 
         ' Node 2 (electricity) and node 11 (inventory) are left out here and stay visible.
-        Me.AdvTree1.Nodes(0).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.GAS)
+        Me.AdvTree1.Nodes(0).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale)
         Me.AdvTree1.Nodes(1).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA)
         Me.AdvTree1.Nodes(3).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.GASOLIO)
         Me.AdvTree1.Nodes(4).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.GPL)
         Me.AdvTree1.Nodes(5).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE)
-        Me.AdvTree1.Nodes(6).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.TELERISCALDAMENTO_raffreddamento)
+        Me.AdvTree1.Nodes(6).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento)
         Me.AdvTree1.Nodes(7).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.CARBONE)
         Me.AdvTree1.Nodes(8).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_o_GASSOSA)
-        Me.AdvTree1.Nodes(9).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.RIFIUTO_SOLIDO_URBANO)
-        Me.AdvTree1.Nodes(10).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO_freecooling)
+        Me.AdvTree1.Nodes(9).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani)
+        Me.AdvTree1.Nodes(10).Visible = combuUsati.IsCategoriaPresente(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento)
 
         If (SelTab = "") Then
             ' The loop stops at Count - 2 so the inventory node is never auto-selected. Node 2 is
@@ -389,7 +389,7 @@ Partial Public Class frmDiagnosi
         Dim DecretoLavorazione As Integer = Me.ProgettoCorrente.Decreto
         ' Both calculations run under TABELLA_1_3_10_TER whatever decree the project uses.
         ' DecretoUltimoCalcolo follows it and is reset to the working decree afterwards.
-        Me.ProgettoCorrente.Decreto = Archivi.clProgetto.eDECRETO.TABELLA_1_3_10_TER
+        Me.ProgettoCorrente.Decreto = Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
         Me.ProgettoCorrente.DecretoUltimoCalcolo = Me.ProgettoCorrente.Decreto
 
         If Not pDemo Then
@@ -436,12 +436,12 @@ Partial Public Class frmDiagnosi
 
         On Error Resume Next
 
-        Dim istanza11300 As cl11300_2017 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.ELETTRICO_PREVISTO, "STATODIFATTO", "STATODIFATTO", True)
+        Dim istanza11300 As cl11300_2017 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI, "STATODIFATTO", "STATODIFATTO", True)
 
         SETTA_MostraStato(istanza11300)
         istanza11300.CaricamentoDati_CalcoloIMPIANTO()
 
-        istanza11300 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.REALE, "STATODIFATTO", "STATODIFATTO", True)
+        istanza11300 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
 
         SETTA_MostraStato(istanza11300)
         istanza11300.CaricamentoDati_CalcoloIMPIANTO()
@@ -472,7 +472,7 @@ Partial Public Class frmDiagnosi
         ' in the database.
         SETTA_PRE_TAILORED_2013()
 
-        Dim istanza11300 As cl11300_2017 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.ELETTRICO_PREVISTO, "STATODIFATTO", "STATODIFATTO", True)
+        Dim istanza11300 As cl11300_2017 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI, "STATODIFATTO", "STATODIFATTO", True)
 
         SETTA_MostraStato(istanza11300)
         ' The calibration settings are applied to each new instance before its data load;
@@ -480,7 +480,7 @@ Partial Public Class frmDiagnosi
         SETTA_DIAGNOSI_TAILORED_2013(istanza11300, DIAGNOSI_Ventilazione_2013, DIAGNOSI_Qint_2013, DIAGNOSI_Qhw_2013, DIAGNOSI_ILL_2013, DIAGNOSI_Impianto)
         istanza11300.CaricamentoDati_CalcoloIMPIANTO()
 
-        istanza11300 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.REALE, "STATODIFATTO", "STATODIFATTO", True)
+        istanza11300 = New cl11300_2017(Me.pGUID_CERTIFICAZIONE, Me.pEdificio, Me.pProgettoCorrente, pFolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
 
         SETTA_MostraStato(istanza11300)
         SETTA_DIAGNOSI_TAILORED_2013(istanza11300, DIAGNOSI_Ventilazione_2013, DIAGNOSI_Qint_2013, DIAGNOSI_Qhw_2013, DIAGNOSI_ILL_2013, DIAGNOSI_Impianto)

@@ -288,11 +288,11 @@ Partial Public Class frmDiagnosi
             sostituisciParametriCombustibile(Combustibile)
 
             Select Case Combustibile.Categoria
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIO
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_OLIO, ElDesc_OLIO, ElId_OLIO, ElEmis_OLIO, ElAltro_OLIO)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_ELETTRICITA, ElDesc_ELETTRICITA, ElId_ELETTRICITA, ElEmis_ELETTRICITA, ElAltro_ELETTRICITA)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.LEGNA
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_LEGNA, ElDesc_LEGNA, ElId_LEGNA, ElEmis_LEGNA, ElAltro_LEGNA)
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_GAS_NATURALE, ElDesc_GAS_NATURALE, ElId_GAS_NATURALE, ElEmis_GAS_NATURALE, ElAltro_GAS_NATURALE)
@@ -302,13 +302,13 @@ Partial Public Class frmDiagnosi
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_GPL, ElDesc_GPL, ElId_GPL, ElEmis_GPL, ElAltro_GPL)
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_CARBONE, ElDesc_CARBONE, ElId_CARBONE, ElEmis_CARBONE, ElAltro_CARBONE)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.PELLET
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Pellets
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_PELLET, ElDesc_PELLET, ElId_PELLET, ElEmis_PELLET, ElAltro_PELLET)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GENERICO_ALTRO
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Altro
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_ALTRO, ElDesc_ALTRO, ElId_ALTRO, ElEmis_ALTRO, ElAltro_ALTRO)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL_E_OLIO
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_GPL_OLIO, ElDesc_GPL_OLIO, ElId_GPL_OLIO, ElEmis_GPL_OLIO, ElAltro_GPL_OLIO)
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO_E_ELETTRICITA
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gasolio
                     TERMOLOG.Archivi.clCombustibile.informazioniCategoriaNew(Combustibile, PotenzaNom_GASOLIO_ELETTRICITA, ElDesc_GASOLIO_ELETTRICITA, ElId_GASOLIO_ELETTRICITA, ElEmis_GASOLIO_ELETTRICITA, ElAltro_GASOLIO_ELETTRICITA)
             End Select
         Next
@@ -342,17 +342,17 @@ Partial Public Class frmDiagnosi
         Dim energia_GPL_OLIO As Single
         Dim energia_GASOLIO_ELETTRICITA As Single
 
-        energia_OLIO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.OLIO, False, Nothing)
-        energia_ALTRO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GENERICO_ALTRO, False, Nothing)
-        energia_ELETTRICITA = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ELETTRICITA, False, Nothing)
-        energia_LEGNA = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.LEGNA, False, Nothing)
+        energia_OLIO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile, False, Nothing)
+        energia_ALTRO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Altro, False, Nothing)
+        energia_ELETTRICITA = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, False, Nothing)
+        energia_LEGNA = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, False, Nothing)
         energia_GAS_NATURALE = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GAS_NATURALE, False, Nothing)
         energia_GASOLIO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO, False, Nothing)
         energia_GPL = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL, False, Nothing)
         energia_CARBONE = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE, False, Nothing)
-        energia_GASOLIO_ELETTRICITA = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO_E_ELETTRICITA, False, Nothing)
-        energia_PELLET = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.PELLET, False, Nothing)
-        energia_GPL_OLIO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL_E_OLIO, False, Nothing)
+        energia_GASOLIO_ELETTRICITA = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gasolio, False, Nothing)
+        energia_PELLET = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Pellets, False, Nothing)
+        energia_GPL_OLIO = fattoriEmAfPBP_correzione_temperature.VettoreEnergetico_EnergiaAnnuaConsumata(TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL, False, Nothing)
 
         Dim QL_OLIO As Single
         ' Quantity is energy / 3.6 / nominal value, e.g. 36000 / 3.6 / 10 = 1000. A nominal value
@@ -484,9 +484,9 @@ Partial Public Class frmDiagnosi
             FileSystem.FileCopy(DETTAGLI, IO.Path.Combine(pFolderTemp, "Diagnosi_DettagliImpianto_SF_TAILORED.xml"))
             'salva output calcolo involucro senza consumi calcolati diagnosi
 
-            Dim NomeXML = clSalvataggio_Involucro_2013.RecuperaNomeXML(Archivi.ClGlobal.E_QUANTO_CALCOLO.SOLO_OPACHE,
+            Dim NomeXML = clSalvataggio_Involucro_2013.RecuperaNomeXML(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO,
                                                                        Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI,
-                                                                       TERMOLOG.Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.FEMMINALE_DINAMICO,
+                                                                       TERMOLOG.Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO,
                                                                        pFolderTemp, "", False, False, False, True, "", False)
             ' GetDettagliInvolucro reads this exact name. The SOLO_OPACHE, DIAGNOSI and
             ' FEMMINALE_DINAMICO choices here must match the ones it constructs with.
@@ -513,8 +513,8 @@ Partial Public Class frmDiagnosi
     ''' </summary>
     Public Shared Function GetDettagliInvolucro() As clSalvataggio_Involucro_2013
         On Error Resume Next
-        Dim passaggioCalcoli As TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO = TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.SOLO_OPACHE
-        Dim oggettoInvolucro_diagnosi = New clSalvataggio_Involucro_2013(passaggioCalcoli, TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI, TERMOLOG.Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.FEMMINALE_DINAMICO, TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, TERMOLOG.Archivi.ClGlobal.edificio.GUID, False, True, "", False)
+        Dim passaggioCalcoli As TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO = TERMOLOG.Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO
+        Dim oggettoInvolucro_diagnosi = New clSalvataggio_Involucro_2013(passaggioCalcoli, TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.DIAGNOSI, TERMOLOG.Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, TERMOLOG.Archivi.ClGlobal.edificio.GUID, False, True, "", False)
         oggettoInvolucro_diagnosi.CaricaDaXMLDiagnosi(IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "Diagnosi_Involucro_SF_TAILORED.xml"))
         Return oggettoInvolucro_diagnosi
     End Function

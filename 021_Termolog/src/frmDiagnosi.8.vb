@@ -98,15 +98,15 @@ Partial Public Class frmDiagnosi
             Select Case c.Categoria
                 Case clCombustibile.E_CATEGORIA.Carbone
                     Call clCombustibile.informazioniCategoriaNew(c, BIOMASSA_sol_consumo, BIOMASSA_sol_UMM, BIOMASSA_sol_costo, BIOMASSA_sol_UMC, BIOMASSA_sol_Fc)
-                Case clCombustibile.E_CATEGORIA.Elettricita
+                Case clCombustibile.E_CATEGORIA.Energia_elettrica
                     Call clCombustibile.informazioniCategoriaNew(c, EL_consumo, EL_UMM, EL_costo, EL_UMC, EL_Fc)
-                Case clCombustibile.E_CATEGORIA.Gas
+                Case clCombustibile.E_CATEGORIA.Gas_naturale
                     Call clCombustibile.informazioniCategoriaNew(c, GAS_consumo, GAS_UMM, GAS_costo, GAS_UMC, GAS_Fc)
                 Case clCombustibile.E_CATEGORIA.Gasolio
                     Call clCombustibile.informazioniCategoriaNew(c, GASOLIO_consumo, GASOLIO_UMM, GASOLIO_costo, GASOLIO_UMC, GASOLIO_Fc)
                 Case clCombustibile.E_CATEGORIA.GPL
                     Call clCombustibile.informazioniCategoriaNew(c, GPL_consumo, GPL_UMM, GPL_costo, GPL_UMC, GPL_Fc)
-                Case clCombustibile.E_CATEGORIA.Olio
+                Case clCombustibile.E_CATEGORIA.Olio_combustibile
                     Call clCombustibile.informazioniCategoriaNew(c, OLIO_consumo, OLIO_UMM, OLIO_costo, OLIO_UMC, OLIO_Fc)
                 Case clCombustibile.E_CATEGORIA.Teleriscaldamento
                     Call clCombustibile.informazioniCategoriaNew(c, TELERISC_consumo, TELERISC_UMM, TELERISC_costo, TELERISC_UMC, TELERISC_Fc)
@@ -409,17 +409,17 @@ Partial Public Class frmDiagnosi
         Dim servizio As clDati.E_SINGOLO_SERVIZIO = sender.tag
 
         Select Case servizio
-            Case clDati.E_SINGOLO_SERVIZIO.NO_Impianto_RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 Diagnosi.EdificioNonDotatoDiImpianto_RISC_2013 = Not Diagnosi.EdificioNonDotatoDiImpianto_RISC_2013
-            Case clDati.E_SINGOLO_SERVIZIO.NO_Impianto_ACS
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Diagnosi.EdificioNonDotatoDiImpianto_ACS_2013 = Not Diagnosi.EdificioNonDotatoDiImpianto_ACS_2013
-            Case clDati.E_SINGOLO_SERVIZIO.NO_Impianto_RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Diagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 = Not Diagnosi.EdificioNonDotatoDiImpianto_RAFF_2013
-            Case clDati.E_SINGOLO_SERVIZIO.NO_Impianto_VENTILAZIONE
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 Diagnosi.EdificioNonDotatoDiImpianto_VENT_2013 = Not Diagnosi.EdificioNonDotatoDiImpianto_VENT_2013
-            Case clDati.E_SINGOLO_SERVIZIO.NO_Impianto_ILLUMINAZIONE
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 Diagnosi.EdificioNonDotatoDiImpianto_ILL_2013 = Not Diagnosi.EdificioNonDotatoDiImpianto_ILL_2013
-            Case clDati.E_SINGOLO_SERVIZIO.NO_Impianto_TRASPORTO
+            Case clDati.E_SINGOLO_SERVIZIO.T
                 Diagnosi.EdificioNonDotatoDiImpianto_TRA_2013 = Not Diagnosi.EdificioNonDotatoDiImpianto_TRA_2013
         End Select
         ' Runs for any tag, even one that matches none of the six cases.
@@ -781,7 +781,7 @@ Partial Public Class frmDiagnosi
             TERMOLOG.Strumenti.Programma.MessaggioDEMO("")
             Exit Sub
         End If
-        Call CtrConfronta1.Scenari_NuovoScenario(sender.tag, E_TIPO_SOSTITUZIONES._return)
+        Call CtrConfronta1.Scenari_NuovoScenario(sender.tag, E_TIPO_SOSTITUZIONES.NESSUNO)
 
         Call CtrConfronta1.SalvaScenari(False, True)
 

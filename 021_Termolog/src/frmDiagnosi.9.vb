@@ -33,7 +33,7 @@ Partial Public Class frmDiagnosi
         Dim decretoSalvato As Integer = ProgettoCorrente.Decreto
         ' DecretoUltimoCalcolo is kept equal to Decreto both when forcing and when restoring, so
         ' it always names the decree actually in force.
-        ProgettoCorrente.Decreto = archivi.clProgetto.eDECRETO.UfficialeFinale_11300_1_e_valutazione_energetica1_3
+        ProgettoCorrente.Decreto = archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
         ProgettoCorrente.DecretoUltimoCalcolo = ProgettoCorrente.Decreto
         Select Case CType(sender, DevComponents.DotNetBar.ButtonItem).Tag
             Case "SCENARIO"
@@ -494,7 +494,7 @@ Partial Public Class frmDiagnosi
         If btnConfronta_Normalizza.Checked Then
             Dim messaggio As String = "<b>Normalizzazione attivata</b>. Il calcolo dello stato di fatto e degli interventi di miglioramento energetico vengono eseguiti con i <b>dati climatici esterni convenzionali</b> secondo norma UNI 10349 e non con le temperature reali eventualmente indicate. Lo stato di fatto calcolato può differire dal calcolo eseguito nella calibrazione del modello"
 
-            Dim msgBox As New frmMsgBox(frmMsgBox.E_MESSAGGIO.Attenzione, "Normalizzazione", messaggio) : msgBox.ShowDialog()
+            Dim msgBox As New frmMsgBox(frmMsgBox.E_MESSAGGIO.DIAGNOSI_NORMALIZZA, "Normalizzazione", messaggio) : msgBox.ShowDialog()
         End If
         pDiagnosi.NormalizzaTemperature = btnConfronta_Normalizza.Checked
     End Sub
@@ -535,7 +535,7 @@ Partial Public Class frmDiagnosi
                             End If
 
                             Dim PT As New Archivi.Elementi.clCollezionePontiTermici
-                            PT.RetrieveFromDB(clGlobal.File_DB, clCollezionePontiTermici.E_ORDINA_PONTI.idDB, "", False, False, False)
+                            PT.RetrieveFromDB(clGlobal.File_DB, clCollezionePontiTermici.E_ORDINA_PONTI.id_asc, "", False, False, False)
                             PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(fileDaAprire, False, selezione.StrutturaDaStampare(StrutturaTermica.E_TIPO.PONTE_TERMICO_GEN), status, PT)
                             status.Dispose()
                         End If

@@ -302,13 +302,13 @@ Partial Public Class frmDispersioni
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.ELEMENTO_DISPERDENTE), 200)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.TIPOLOGIA), 90)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.A_LORDA), 130)
-        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.F_GEN), 30)
-        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.F_AGG), 35)
+        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.ORIENTAMENTO), 30)
+        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.GRUPPO), 35)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.A_DETRATTA), 70)
-        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.AREA_ICO), 65)
-        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.L_ICO), 65)
+        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.A_NETTA), 65)
+        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.U), 65)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.e), 50)
-        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.TIPOPONTE), 90)
+        dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.VERSO), 90)
         dove.ColWidths.SetSize(CInt(ctrDispersioni.E_COLONNA.NOTE), 130)
 
         ' Every visible column except STRUTTURA is subtracted from the available width, so hiding

@@ -68,7 +68,7 @@ Partial Public Class frmIbrido
             ' checked. Otherwise this returns POMPA_DI_CALORE, even when no radio is checked at
             ' all.
             If RadioPompaCompressioneVaporeRisc.Checked OrElse RadioPompaCompressioneVaporeRev.Checked Then
-                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE
+                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             Else
                 Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
             End If
@@ -78,10 +78,10 @@ Partial Public Class frmIbrido
     Public ReadOnly Property TipoPompa_H As clPompaDiCalore.E_TipoPompa
         Get
             ' Follows CategoriaPDC_H only, so the two always agree.
-            If CategoriaPDC_H = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE Then
-                Return clPompaDiCalore.E_TipoPompa.Rev_a_Compressione
+            If CategoriaPDC_H = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+                Return clPompaDiCalore.E_TipoPompa.Compressione
             Else
-                Return clPompaDiCalore.E_TipoPompa.Rev_ad_Assorbimento
+                Return clPompaDiCalore.E_TipoPompa.Assorbimento
             End If
         End Get
     End Property
@@ -91,7 +91,7 @@ Partial Public Class frmIbrido
         Get
             ' Same rule as CategoriaPDC_H, but pairs the cooling radio with the reversible one.
             If RadioPompaCompressioneVaporeRaff.Checked OrElse RadioPompaCompressioneVaporeRev.Checked Then
-                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE
+                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             Else
                 Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
             End If
@@ -100,10 +100,10 @@ Partial Public Class frmIbrido
 
     Public ReadOnly Property TipoPompa_C As clPompaDiCalore.E_TipoPompa
         Get
-            If CategoriaPDC_C = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE Then
-                Return clPompaDiCalore.E_TipoPompa.Rev_a_Compressione
+            If CategoriaPDC_C = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+                Return clPompaDiCalore.E_TipoPompa.Compressione
             Else
-                Return clPompaDiCalore.E_TipoPompa.Rev_ad_Assorbimento
+                Return clPompaDiCalore.E_TipoPompa.Assorbimento
             End If
         End Get
     End Property
@@ -248,7 +248,7 @@ Partial Public Class frmIbrido
         End If
 
         'caldo
-        If (CentraleRisc.Tipologia_SI_H(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.CONVERTITORE_ARIA_CALDA) Then
+        If (CentraleRisc.Tipologia_SI_H(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico) Then
             ' Warm-air converter systems cannot take a hybrid backup, so both hybrid boxes are
             ' locked.
             chkIbridoRev.Enabled = False
@@ -393,7 +393,7 @@ Partial Public Class frmIbrido
     Private Sub btnArchivio_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnArchivio.Click
         On Error Resume Next
 
-        Dim obf As New ArchiviUI.frmGeneratoriNew(False, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.NESSUNO, Archivi.Elementi.Generatore.E_FLUIDO.Nessuno, False, False, Nothing, False)
+        Dim obf As New ArchiviUI.frmGeneratoriNew(False, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI, Archivi.Elementi.Generatore.E_FLUIDO.Nessuno, False, False, Nothing, False)
         obf.StoSelezionandoGeneratore = True
         obf.SoloReversibili = True
         obf.ShowDialog()
@@ -483,11 +483,11 @@ Partial Public Class frmIbrido
         chkPreferiti.Checked = Programma.Get_WizardSoloGeneratoriPreferiti
         chkPreferiti.Tag = ""
 
-        RadioPompaAssorbimentoFuocoDirettoRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
-        RadioPompaCompressioneVaporeRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
+        RadioPompaAssorbimentoFuocoDirettoRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
+        RadioPompaCompressioneVaporeRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
 
-        RadioPompaAssorbimentoFuocoDirettoRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
-        RadioPompaCompressioneVaporeRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+        RadioPompaAssorbimentoFuocoDirettoRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+        RadioPompaCompressioneVaporeRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
 
         Strumenti.clStrumenti.InitNumericUpDownAnno(txtAnnoInstallazione)
     End Sub
@@ -509,17 +509,17 @@ Partial Public Class frmIbrido
     Private Function AriaCaldaFredda(centrale As cl_CentraleTermica) As Boolean
         On Error Resume Next
         Select Case centrale.Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Dim oSIC As cl_SistemaImpiantistico_C
                 oSIC = ClGlobal.edificio.SistemiImpiantistici_C.Find(centrale.GUID_SI_C)
                 Return Not oSIC.IsIdronico
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.INTEGRAZIONE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Ventilazione
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 Dim oSIR As cl_SistemaImpiantistico_H
                 oSIR = ClGlobal.edificio.SistemiImpiantistici_H.Find(centrale.GUID_SI_H)
                 Return Not oSIR.IsIdronico
 
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ARIA_PRIMARIA
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 Dim oSIv As cl_SistemaImpiantistico_W
                 oSIv = ClGlobal.edificio.SistemiImpiantistici_W.Find(centrale.GUID_SI_W)
                 Return Not oSIv.IsIdronico

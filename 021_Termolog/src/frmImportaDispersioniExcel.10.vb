@@ -358,7 +358,7 @@ Partial Public Class frmImportaDispersioniExcel
 
                         If nuovaPrecalcolata.Id = 0 Then
                             nuovaPrecalcolata.Nome = strutturaRow
-                            nuovaPrecalcolata.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO_TAPPARELLA
+                            nuovaPrecalcolata.Tipo = Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
                             nuovaPrecalcolata.U = normalizzaU(uRow)
                             nuovaPrecalcolata.DisperdeVerso = normalizzaVerso(versoRow)
                             nuovaPrecalcolata.Spessore = spessoreMedioMuri

@@ -154,7 +154,7 @@ Partial Public Class frmImportaDispersioniExcel
                                 zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE
                             Case strConfinante.ToLower.Contains("edificio") Or strConfinante.ToLower.Contains("confinante")
                                 zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE
-                                zonaConfinante.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E1
+                                zonaConfinante.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
                             Case strConfinante.ToLower.Contains("cantina")
                                 zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                             Case strConfinante.ToLower.Contains("garage")

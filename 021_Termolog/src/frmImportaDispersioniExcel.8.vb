@@ -86,7 +86,7 @@ Partial Public Class frmImportaDispersioniExcel
                     ' The direction is compared only when a stored record was found (Id not 0), it
                     ' has a direction and its Tipo matches this class. Otherwise the row passes.
                     If Not IsNothing(precalc.DisperdeVerso) _
-                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.VETRO _
+                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE _
                         AndAlso precalc.Id <> 0 Then
                         If Not precalc.DisperdeVerso.Equals(normalizzaVerso(verso)) Then
                             msgTitleError1 &= String.Format(msgError1.Clone, idStruttura, idUI, idZona, idLocale, idStruttura) & Environment.NewLine
@@ -153,7 +153,7 @@ Partial Public Class frmImportaDispersioniExcel
                     'controllo verso di dispersione
                     precalc.RetrieveFromNome(Programma.Nome_dbRelazioneCorrente(pFolderTemp), idStruttura, Nothing)
                     If Not IsNothing(precalc.DisperdeVerso) _
-                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PONTE_TERMICO_SINGOLO _
+                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO _
                         AndAlso precalc.Id <> 0 Then
                         If Not precalc.DisperdeVerso.Equals(normalizzaVerso(verso)) Then
                             msgTitleError1 &= String.Format(msgError1.Clone, idStruttura, idUI, idZona, idLocale, idStruttura) & Environment.NewLine
@@ -183,7 +183,7 @@ Partial Public Class frmImportaDispersioniExcel
                     End If
                     precalc.RetrieveFromNome(Programma.Nome_dbRelazioneCorrente(pFolderTemp), idStruttura, Nothing)
                     If Not IsNothing(precalc.DisperdeVerso) _
-                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PONTE_TERMICO_MISTO _
+                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA _
                         AndAlso precalc.Id <> 0 Then
                         If Not precalc.DisperdeVerso.Equals(normalizzaVerso(verso)) Then
                             msgTitleError1 &= String.Format(msgError1.Clone, idStruttura, idUI, idZona, idLocale, idStruttura) & Environment.NewLine
@@ -215,7 +215,7 @@ Partial Public Class frmImportaDispersioniExcel
                     End If
                     precalc.RetrieveFromNome(Programma.Nome_dbRelazioneCorrente(pFolderTemp), idStruttura, Nothing)
                     If Not IsNothing(precalc.DisperdeVerso) _
-                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.ELEMENTO_COVER _
+                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PORTA _
                         AndAlso precalc.Id <> 0 Then
                         If Not precalc.DisperdeVerso.Equals(normalizzaVerso(verso)) Then
                             msgTitleError1 &= String.Format(msgError1.Clone, idStruttura, idUI, idZona, idLocale, idStruttura) & Environment.NewLine
@@ -241,7 +241,7 @@ Partial Public Class frmImportaDispersioniExcel
                     End If
                     precalc.RetrieveFromNome(Programma.Nome_dbRelazioneCorrente(pFolderTemp), idStruttura, Nothing)
                     If Not IsNothing(precalc.DisperdeVerso) _
-                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.ELEMENTO_COVER_PARENTI _
+                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO _
                         AndAlso precalc.Id <> 0 Then
                         If Not precalc.DisperdeVerso.Equals(normalizzaVerso(verso)) Then
                             msgTitleError1 &= String.Format(msgError1.Clone, idStruttura, idUI, idZona, idLocale, idStruttura) & Environment.NewLine
@@ -262,7 +262,7 @@ Partial Public Class frmImportaDispersioniExcel
                     'controllo verso di dispersione
                     precalc.RetrieveFromNome(Programma.Nome_dbRelazioneCorrente(pFolderTemp), idStruttura, Nothing)
                     If Not IsNothing(precalc.DisperdeVerso) _
-                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.TETTO _
+                        AndAlso precalc.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO _
                         AndAlso precalc.Id <> 0 Then
                         If Not precalc.DisperdeVerso.Equals(normalizzaVerso(verso)) Then
                             msgTitleError1 &= String.Format(msgError1.Clone, idStruttura, idUI, idZona, idLocale, idStruttura) & Environment.NewLine

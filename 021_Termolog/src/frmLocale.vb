@@ -346,7 +346,7 @@ Public Class frmLocale
 
         ventilazioneLocale_H.Semplificato = Not chkLocale_VentilazioneAvanzata.Checked
 
-        ventilazioneLocale_H.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Heating, pLocale)
+        ventilazioneLocale_H.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, pLocale)
         ' With Dock = Top the highest child index docks first. The resulting top-to-bottom order
         ' is checkbox panel, share panel, heating, cooling, ventilation.
         ExpandablePanel_LOCALE_Ventilazione.Controls.SetChildIndex(ventilazioneLocale_V, 0)
@@ -623,7 +623,7 @@ Public Class frmLocale
                 ExpandablePanel_LOCALE_Ventilazione.AutoSize = True
                 ventilazioneLocale_V.Dock = System.Windows.Forms.DockStyle.Top
             End If
-            ventilazioneLocale_V.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilation, pLocale)
+            ventilazioneLocale_V.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione, pLocale)
 
             If ventilazioneLocale_C Is Nothing Then
                 ventilazioneLocale_C = New ctrVentilazione
@@ -632,7 +632,7 @@ Public Class frmLocale
                 ExpandablePanel_LOCALE_Ventilazione.AutoSize = True
                 ventilazioneLocale_C.Dock = System.Windows.Forms.DockStyle.Top
             End If
-            ventilazioneLocale_C.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Cooling, pLocale)
+            ventilazioneLocale_C.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento, pLocale)
         End If
 
         If ventilazioneLocale_C IsNot Nothing Then ventilazioneLocale_C.Visible = Not ventSempl
@@ -720,8 +720,8 @@ Public Class frmLocale
             txtVentilazionePercentuale.Location = New Point(15 + lbl_VentilazionePercentuale.Width + 10, 8)
             txtVentilazionePercentuale.ValoreMinValidazione = 0.0
             txtVentilazionePercentuale.ValoreMaxValidazione = 100.0
-            txtVentilazionePercentuale.StileNumerico = StileTestoNumerico.Integer
-            txtVentilazionePercentuale.TipoInputTestuale = TipoInputTesto.Numero
+            txtVentilazionePercentuale.StileNumerico = StileTestoNumerico.Nessuno
+            txtVentilazionePercentuale.TipoInputTestuale = TipoInputTesto.Numerico
             txtVentilazionePercentuale.Width = 60
             txtVentilazionePercentuale.TextAlign = HorizontalAlignment.Right
             ventilazioneLocale_PannelloQuota.Controls.Add(txtVentilazionePercentuale)
@@ -744,7 +744,7 @@ Public Class frmLocale
         txtVentilazionePercentuale.Value = pLocale.VentilazioneQuota
 
         ventilazioneLocale_H.Semplificato = Not chkLocale_VentilazioneAvanzata.Checked
-        ventilazioneLocale_H.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Heating, pLocale)
+        ventilazioneLocale_H.NewLoad(pZona, clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento, pLocale)
         ' The share panel shows only when the building has a ventilation system, the zone controls
         ' ventilation and the zone allows a percentage share.
         ventilazioneLocale_PannelloQuota.Visible = Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 AndAlso pZona.boolVentilazione_DiZona AndAlso pZona.VentilazionePercentuale
@@ -1056,7 +1056,7 @@ Public Class frmLocale
             Dim dbConnection As SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(dbConnection, Programma.Nome_dbRelazioneCorrente(foldertemp), False)
             Dim zone As New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-            zone.RetrieveFromDB(dbConnection, clCollezione_ZoneRiscaldate.E_FILTRO.tutte, ClGlobal.edificio, guidUI, True, False, False)
+            zone.RetrieveFromDB(dbConnection, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, guidUI, True, False, False)
 
             ' Collects the zone names assigned during this copy, so each new zone gets a distinct
             ' name.

@@ -497,7 +497,7 @@ Partial Class frmMotoreOrario_PreCalcolo
         '
         resources.ApplyResources(Me.CtrMotoreOrario_DatiGenerali1, "CtrMotoreOrario_DatiGenerali1")
         Me.CtrMotoreOrario_DatiGenerali1.BackColor = System.Drawing.Color.White
-        Me.CtrMotoreOrario_DatiGenerali1.CosaCalcolo = TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata
+        Me.CtrMotoreOrario_DatiGenerali1.CosaCalcolo = TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR
         Me.CtrMotoreOrario_DatiGenerali1.Name = "CtrMotoreOrario_DatiGenerali1"
         '
         'FlowLayoutPanel3

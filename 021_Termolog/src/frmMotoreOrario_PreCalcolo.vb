@@ -158,9 +158,9 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
         ' cmbUI sits at cmbZona's location (InitForm), so at most one of them is visible,
         ' chosen by the calculation scope.
-        cmbUI.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.unità_immobiliare)
-        cmbZona.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata)
-        cmbLocale.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata)
+        cmbUI.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI)
+        cmbZona.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR)
+        cmbLocale.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR)
         MostraDatiGenerali()
 
         scriviIntervalloDiCalcoloEUnita()
@@ -582,13 +582,13 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         chkTipo_PotInfReale_Checked = False
 
         Select Case MotoreOrario.TipoDiCalcolo
-            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_reale
+            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.REALE
                 chkTipo_Reale_Checked = True
-            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_zero_impianto
+            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
                 chkTipo_PotNulla_Checked = True
-            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata
+            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
                 chkTipo_PotInf24h_Checked = True
-            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_impianto_con_vincolo_di_potenza
+            Case clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
                 chkTipo_PotInfReale_Checked = True
         End Select
         immagine()
@@ -791,13 +791,13 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         ' its previous value.
         Select Case True
             Case chkTipo_Reale_Checked
-                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_reale
+                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.REALE
             Case chkTipo_PotNulla_Checked
-                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_zero_impianto
+                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
             Case chkTipo_PotInf24h_Checked
-                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata
+                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H
             Case chkTipo_PotInfReale_Checked
-                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_impianto_con_vincolo_di_potenza
+                MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
         End Select
 
         MotoreOrario.GUID_UI = DirectCast(cmbUI.SelectedItem, Strumenti.clElementoCombo).GUID
@@ -855,13 +855,13 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         ' When the user leaves a zone in zone mode, the values edited in the details control
         ' are written to that zone's record first. This way they are not lost when the control
         ' reloads. The first call is skipped while LastZR is empty.
-        If LastZR <> "" AndAlso LastZR <> MotoreOrario.GUIDZona AndAlso LastCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata Then
-            zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.zona_climatizzata, ClGlobal.edificio, LastZR, True, True, False)
+        If LastZR <> "" AndAlso LastZR <> MotoreOrario.GUIDZona AndAlso LastCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR Then
+            zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ZR, ClGlobal.edificio, LastZR, True, True, False)
             zoneRiscaldate(0).inEN_ISO_DIS_52016.f_int_c = CtrMotoreOrario_DatiGenerali1.f_int_c
             zoneRiscaldate(0).inEN_ISO_DIS_52016.f_sol_c = CtrMotoreOrario_DatiGenerali1.f_sol_c
             ' For the unlimited-power type the control shows 1 for f_H_c and f_C_c (see
             ' below). Writing that back would overwrite the stored factors.
-            If MotoreOrario.TipoDiCalcolo <> clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata Then
+            If MotoreOrario.TipoDiCalcolo <> clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H Then
                 zoneRiscaldate(0).inEN_ISO_DIS_52016.f_H_c = CtrMotoreOrario_DatiGenerali1.f_H_c
                 zoneRiscaldate(0).inEN_ISO_DIS_52016.f_C_c = CtrMotoreOrario_DatiGenerali1.f_C_c
             End If
@@ -872,20 +872,20 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         LastCalcolo = MotoreOrario.CosaCalcolo
         LastZR = MotoreOrario.GUIDZona
 
-        cmbUI.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.unità_immobiliare)
-        cmbZona.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata)
-        cmbLocale.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata)
+        cmbUI.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI)
+        cmbZona.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR)
+        cmbLocale.Visible = (MotoreOrario.CosaCalcolo = clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR)
 
         'retrieve dalla zona che vado a visualizzare e li mostro in pagina
         Select Case MotoreOrario.CosaCalcolo
             ' The zones read depend on the scope: all zones, the zones of GUID_UI, or the
             ' single zone GUIDZona.
-            Case clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.intero_edificio
-                zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.senza_filtro, ClGlobal.edificio, "", True, True, False)
-            Case clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.unità_immobiliare
-                zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.unità_immobiliare, ClGlobal.edificio, MotoreOrario.GUID_UI, True, True, False)
-            Case clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.zona_climatizzata
-                zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.zona_climatizzata, ClGlobal.edificio, MotoreOrario.GUIDZona, True, True, False)
+            Case clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio
+                zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, True, False)
+            Case clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI
+                zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, ClGlobal.edificio, MotoreOrario.GUID_UI, True, True, False)
+            Case clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR
+                zoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.ZR, ClGlobal.edificio, MotoreOrario.GUIDZona, True, True, False)
         End Select
         ' With no zones, the control keeps its previous values.
         If zoneRiscaldate.Count = 0 Then Exit Sub
@@ -914,7 +914,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
                         'H_tb
                         If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.finestra Then
-                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
+                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
                         ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Then
                             ' Only ponte_termico entries facing "Esterno" add U × AreaNetta to
@@ -932,15 +932,15 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
             ' The power caps are worked out per zone inside the loop.
             Select Case MotoreOrario.TipoDiCalcolo
-                Case E_CALCOLO_ORARIO.dinamico_zero_impianto
+                Case E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
                     Phi_H = 0
                     Phi_C = 0
-                Case E_CALCOLO_ORARIO.dinamico_potenza_illimitata, E_CALCOLO_ORARIO.dinamico_impianto_con_vincolo_di_potenza
+                Case E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H, E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
                     ' Both unlimited and power-constrained types get this fixed cap. Design
                     ' powers are not used for either of them here.
                     Phi_H = 1000000000000
                     Phi_C = 1000000000000
-                Case E_CALCOLO_ORARIO.dinamico_reale
+                Case E_CALCOLO_ORARIO.REALE
                     Dim ramificazioneH As Archivi.cl_Ramificazione_H
                     ' For dinamico_reale, the design powers of the active "STATODIFATTO"
                     ' branches are added up across all zones in the selection.
@@ -969,8 +969,8 @@ Partial Public Class frmMotoreOrario_PreCalcolo
             Tetai_C = ZoneRiscaldata.inEN_ISO_DIS_52016.f_sol_c
             ' For the unlimited-power type both factors are shown as 1, the same value
             ' ImportaDatiGeneraliTERMOLOG sends to the engine.
-            Tetae_air_H = IIf(MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata, 1, ZoneRiscaldata.inEN_ISO_DIS_52016.f_H_c)
-            Tetae_air_C = IIf(MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata, 1, ZoneRiscaldata.inEN_ISO_DIS_52016.f_C_c)
+            Tetae_air_H = IIf(MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H, 1, ZoneRiscaldata.inEN_ISO_DIS_52016.f_H_c)
+            Tetae_air_C = IIf(MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H, 1, ZoneRiscaldata.inEN_ISO_DIS_52016.f_C_c)
         Next
 
         CtrMotoreOrario_DatiGenerali1.A_use = superf
@@ -1004,7 +1004,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
         Dim zoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
         ' The filter value is the numeric zone id as text.
-        zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.zona_climatizzata, ClGlobal.edificio, idZona.ToString, True, True, False)
+        zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, ClGlobal.edificio, idZona.ToString, True, True, False)
         ' Unless exactly one zone is found, the method stops. Apart from the three fields set
         ' above, general keeps whatever it held before.
         If zoneRiscaldate.Count <> 1 Then Exit Sub
@@ -1072,7 +1072,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         MotoreOrario.general.f_sol_c = d
 
         ' The unlimited-power type always gets 1 here, whatever the zone or scenario holds.
-        If MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata Then
+        If MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H Then
             d = 1
         Else
             If Not schedule Is Nothing Then
@@ -1083,7 +1083,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         End If
         MotoreOrario.general.f_H_c = d
 
-        If MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.dinamico_potenza_illimitata Then
+        If MotoreOrario.TipoDiCalcolo = clEN_ISO_DIS_52016.E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H Then
             d = 1
         Else
             If Not schedule Is Nothing Then
@@ -1141,7 +1141,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
                     'H_tb
                     If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.finestra Then
-                    ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
+                    ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
                     ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Then
                         H_tb += dispersione.U * dispersione.AreaNetta
@@ -1160,14 +1160,14 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         ' Same power rules as in MostraDatiGenerali. For dinamico_reale the zone's branches
         ' are summed even when a single room is imported.
         Select Case MotoreOrario.TipoDiCalcolo
-            Case E_CALCOLO_ORARIO.dinamico_zero_impianto
+            Case E_CALCOLO_ORARIO.IDEALE_POTENZA_NULLA
                 phiHeat = 0
                 phiCool = 0
-            Case E_CALCOLO_ORARIO.dinamico_potenza_illimitata, E_CALCOLO_ORARIO.dinamico_impianto_con_vincolo_di_potenza
+            Case E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_24H, E_CALCOLO_ORARIO.IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
                 phiHeat = 1000000000000
                 phiCool = 1000000000000
 
-            Case E_CALCOLO_ORARIO.dinamico_reale
+            Case E_CALCOLO_ORARIO.REALE
                 Dim ramificazioneH As Archivi.cl_Ramificazione_H
                 For Each ramificazioneH In zoneRiscaldata.Get_Ramificazioni_H_Attive("STATODIFATTO")
                     phiHeat += ramificazioneH.Fi_des
@@ -1251,7 +1251,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
         Dim zoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
         If involucro Is Nothing Then
-            zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.zona_climatizzata, edificioCorrente, idZona.ToString, True, True, False)
+            zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, edificioCorrente, idZona.ToString, True, True, False)
         Else
             ' Assigning the dictionaries shares involucro's instances. Elements loaded here
             ' stay cached in involucro after the call.
@@ -1361,7 +1361,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                             Hk = finestraCorrente.primoGeometria.Altezza
                         Else
                             ' Verticale and copertura entries share the opaque model.
-                            If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
+                            If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
                                 If Not dictionaryOPACHE.ContainsKey(dispersione.IDStruttura) Then
                                     opacaCorrente = New Opaca
@@ -1449,7 +1449,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
                         ' Centroid and orientation vectors are copied for every external entry
                         ' except ponte_termico and terra.
-                        If Not (dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.terra) Then
+                        If Not (dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA) Then
                             [structure].xBari = dispersione.xBari 'modificato 31 10 2018
                             [structure].yBari = dispersione.yBari 'modificato 31 10 2018
                             [structure].zBari = dispersione.zBari
@@ -1486,7 +1486,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                     Dim angoloMax As Double = 0
                                     [structure].RsideFin = New clEN_ISO_DIS_52016_SideFin
                                     For ap As Integer = 0 To dispersione.collApporti.Count - 1
-                                        If dispersione.collApporti.Item(ap).Angolo > angoloMax AndAlso dispersione.collApporti.Item(ap).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Aletta_Verticale_Dx Then
+                                        If dispersione.collApporti.Item(ap).Angolo > angoloMax AndAlso dispersione.collApporti.Item(ap).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO Then
                                             angoloMax = dispersione.collApporti.Item(ap).Angolo
                                             [structure].RsideFin.Dk = dispersione.collApporti.Item(ap).AggettoVerticale_d
                                             [structure].RsideFin.Lk = dispersione.collApporti.Item(ap).AggettoVerticale_c
@@ -1502,7 +1502,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                     Dim angoloMax As Double = 0
                                     [structure].LsideFin = New clEN_ISO_DIS_52016_SideFin
                                     For ap As Integer = 0 To dispersione.collApporti.Count - 1
-                                        If dispersione.collApporti.Item(ap).Angolo > angoloMax AndAlso dispersione.collApporti.Item(ap).tipoApporto = clApportoSolare.e_TIPOAPPORTO.Aletta_Verticale_Sx Then
+                                        If dispersione.collApporti.Item(ap).Angolo > angoloMax AndAlso dispersione.collApporti.Item(ap).tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO Then
                                             angoloMax = dispersione.collApporti.Item(ap).Angolo
                                             [structure].LsideFin.Dk = dispersione.collApporti.Item(ap).AggettoVerticale_d
                                             [structure].LsideFin.Lk = dispersione.collApporti.Item(ap).AggettoVerticale_c
@@ -1542,7 +1542,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                         ' IDStruttura.
                         If dispersione.Verso = "Locale interno alla zona" Then
 
-                            If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
+                            If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
                                 If Not dictionaryOPACHE.ContainsKey(dispersione.IDStruttura) Then
                                     opacaCorrente = New Opaca
@@ -1577,7 +1577,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                 ' partitions.
                                 [structure].hce_eli = 0.0
                                 [structure].hre_eli = 0.0
-                                [structure].Subtype = E_SUBTYPE.class_default
+                                [structure].Subtype = E_SUBTYPE.AD
 
                                 [structure].Sonda = dispersione.Sonda
                                 [structure].Codice = dispersione.Codice
@@ -1623,7 +1623,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                     [structure].asol_pli_4_eli = 0.0
                                     [structure].asol_pli_5_eli = [structure].asol_eli
 
-                                    [structure].Subtype = E_SUBTYPE.class_default
+                                    [structure].Subtype = E_SUBTYPE.AD
 
                                     [structure].Sonda = dispersione.Sonda
                                     [structure].Codice = dispersione.Codice
@@ -1714,9 +1714,9 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                         ' Unheated zones get change_of_rQo. Ground-type zones
                                         ' (TipoZNR 2) get class_default.
                                         If suzona Then
-                                            [structure].Subtype = E_SUBTYPE.change_of_rQo
+                                            [structure].Subtype = E_SUBTYPE.ZTU
                                         Else
-                                            [structure].Subtype = E_SUBTYPE.class_default
+                                            [structure].Subtype = E_SUBTYPE.AD
                                         End If
                                         ' ZTU is set only when called with involucro. Its
                                         ' factors come from the record in
@@ -1731,7 +1731,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                         [structure].Codice = dispersione.Codice
                                         MotoreOrario.structures.Add([structure])
                                     Else
-                                        If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
+                                        If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
                                             ' Ground-type opaque elements get their own cache,
                                             ' so the same IDStruttura used elsewhere keeps its
@@ -1788,7 +1788,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
 
                                             If suzona Then
-                                                [structure].Subtype = E_SUBTYPE.change_of_rQo
+                                                [structure].Subtype = E_SUBTYPE.ZTU
 
                                             Else
                                                 ' Ground-type opaque elements have no external
@@ -1796,7 +1796,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                                 ' unheated zone keep the model's coefficients.
                                                 [structure].hre_eli = 0.0
                                                 [structure].hce_eli = 0.0
-                                                [structure].Subtype = E_SUBTYPE.class_default
+                                                [structure].Subtype = E_SUBTYPE.AD
                                             End If
                                             If Not involucro Is Nothing AndAlso suzona Then
                                                 [structure].ZTU = New clEN_ISO_DIS_52016_ZTU
@@ -1846,9 +1846,9 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                             [structure].asol_pli_4_eli = 0.0
                                             [structure].asol_pli_5_eli = [structure].asol_eli
                                             If suzona Then
-                                                [structure].Subtype = E_SUBTYPE.change_of_rQo
+                                                [structure].Subtype = E_SUBTYPE.ZTU
                                             Else
-                                                [structure].Subtype = E_SUBTYPE.class_default
+                                                [structure].Subtype = E_SUBTYPE.AD
                                             End If
                                             If Not involucro Is Nothing AndAlso suzona Then
                                                 [structure].ZTU = New clEN_ISO_DIS_52016_ZTU

@@ -35,12 +35,12 @@ Public Class frmNuovoAccumulo
         ' closed with OK.
         Me.UsatoDaPannelloSolareTermico = Me.RadioButton3.Checked
         If Me.RadioButtonAccCentrale.Checked Then
-            Me.Tipo = cl_Accumulo.E_TIPO.SERBATOIO_ACCUMULO_CENTRALE
+            Me.Tipo = cl_Accumulo.E_TIPO.Centrale
             If Me.cmbCentrale2.SelectedIndex <> -1 Then
                 Dim c As cl_CentraleTermica = Me.cmbCentrale2.SelectedItem
                 ' Only one central-plant tank is allowed per plant, matched by the plant GUID.
                 For i = 0 To ClGlobal.edificio.Accumuli.Count - 1
-                    If ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.SERBATOIO_ACCUMULO_CENTRALE Then
+                    If ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.Centrale Then
                         If ClGlobal.edificio.Accumuli(i).GUIDCentrale = c.GUID Then
                             MsgBox("E' già presente un accumulo per la centrale: " & c.Nome, MsgBoxStyle.Information, My.Resources.Attenzione)
                             Exit Sub
@@ -59,13 +59,13 @@ Public Class frmNuovoAccumulo
 
         Else
             If Me.RadioButtonAccSistema.Checked Then
-                Me.Tipo = cl_Accumulo.E_TIPO.SERBATOIO_ACCUMULO_LINEA_PRIMARIO_CALDAIA
+                Me.Tipo = cl_Accumulo.E_TIPO.Compensatore
                 Me.idgeneratore = -1
                 ' A system-wide tank carries no plant GUID and is not checked for duplicates.
                 Me.GUIDcentrale = ""
 
             Else
-                Me.Tipo = cl_Accumulo.E_TIPO.SERBATOIO_ACCUMULO_GENERATORE
+                Me.Tipo = cl_Accumulo.E_TIPO.Puffer
                 If Me.cmbCentrale.SelectedIndex <> -1 And Me.cmbGeneratore.SelectedIndex <> -1 Then
 
                     Dim c As cl_CentraleTermica = Me.cmbCentrale.SelectedItem

@@ -59,7 +59,7 @@ Partial Class frmOpzioni_UNI_2013
         '
         'GridRiflettanza
         '
-        Me.GridRiflettanza.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.AccumulativeRotation
+        Me.GridRiflettanza.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Vertical
         Me.GridRiflettanza.AllowDrop = True
         resources.ApplyResources(Me.GridRiflettanza, "GridRiflettanza")
         GridBaseStyle1.Name = "Standard"

@@ -155,9 +155,9 @@ Partial Class frmPompaDiCalore
         '
         resources.ApplyResources(Me.txtTPozzoCaldo_Riscaldamento, "txtTPozzoCaldo_Riscaldamento")
         Me.txtTPozzoCaldo_Riscaldamento.Name = "txtTPozzoCaldo_Riscaldamento"
-        Me.txtTPozzoCaldo_Riscaldamento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtTPozzoCaldo_Riscaldamento.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTPozzoCaldo_Riscaldamento.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTPozzoCaldo_Riscaldamento.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtTPozzoCaldo_Riscaldamento.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTPozzoCaldo_Riscaldamento.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTPozzoCaldo_Riscaldamento.ValoreMaxValidazione = 0R
         Me.txtTPozzoCaldo_Riscaldamento.ValoreMinValidazione = 0R
         '
@@ -197,10 +197,10 @@ Partial Class frmPompaDiCalore
         resources.ApplyResources(Me.txtTMediaProva, "txtTMediaProva")
         Me.txtTMediaProva.Name = "txtTMediaProva"
         Me.txtTMediaProva.ReadOnly = True
-        Me.txtTMediaProva.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
+        Me.txtTMediaProva.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtTMediaProva.TabStop = False
-        Me.txtTMediaProva.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTMediaProva.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTMediaProva.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTMediaProva.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTMediaProva.ValoreMaxValidazione = 0R
         Me.txtTMediaProva.ValoreMinValidazione = 0R
         '
@@ -223,9 +223,9 @@ Partial Class frmPompaDiCalore
         '
         resources.ApplyResources(Me.txtTRitornoProgetto, "txtTRitornoProgetto")
         Me.txtTRitornoProgetto.Name = "txtTRitornoProgetto"
-        Me.txtTRitornoProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtTRitornoProgetto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTRitornoProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTRitornoProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtTRitornoProgetto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTRitornoProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTRitornoProgetto.ValoreMaxValidazione = 0R
         Me.txtTRitornoProgetto.ValoreMinValidazione = 0R
         '
@@ -238,9 +238,9 @@ Partial Class frmPompaDiCalore
         '
         resources.ApplyResources(Me.txtTMandataProgetto, "txtTMandataProgetto")
         Me.txtTMandataProgetto.Name = "txtTMandataProgetto"
-        Me.txtTMandataProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtTMandataProgetto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTMandataProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTMandataProgetto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtTMandataProgetto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTMandataProgetto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTMandataProgetto.ValoreMaxValidazione = 0R
         Me.txtTMandataProgetto.ValoreMinValidazione = 0R
         '
@@ -262,9 +262,9 @@ Partial Class frmPompaDiCalore
         Me.txtTPozzoCaldo_ACS.BackColor = System.Drawing.Color.White
         resources.ApplyResources(Me.txtTPozzoCaldo_ACS, "txtTPozzoCaldo_ACS")
         Me.txtTPozzoCaldo_ACS.Name = "txtTPozzoCaldo_ACS"
-        Me.txtTPozzoCaldo_ACS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtTPozzoCaldo_ACS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTPozzoCaldo_ACS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTPozzoCaldo_ACS.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtTPozzoCaldo_ACS.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTPozzoCaldo_ACS.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTPozzoCaldo_ACS.ValoreMaxValidazione = 0R
         Me.txtTPozzoCaldo_ACS.ValoreMinValidazione = 0R
         '
@@ -312,9 +312,9 @@ Partial Class frmPompaDiCalore
         '
         resources.ApplyResources(Me.txtPbollaria, "txtPbollaria")
         Me.txtPbollaria.Name = "txtPbollaria"
-        Me.txtPbollaria.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtPbollaria.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtPbollaria.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtPbollaria.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtPbollaria.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtPbollaria.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtPbollaria.ValoreMaxValidazione = 0R
         Me.txtPbollaria.ValoreMinValidazione = 0R
         '
@@ -366,9 +366,9 @@ Partial Class frmPompaDiCalore
         '
         resources.ApplyResources(Me.txtTest, "txtTest")
         Me.txtTest.Name = "txtTest"
-        Me.txtTest.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtTest.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTest.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTest.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtTest.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTest.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTest.ValoreMaxValidazione = 0R
         Me.txtTest.ValoreMinValidazione = 0R
         '
@@ -376,9 +376,9 @@ Partial Class frmPompaDiCalore
         '
         resources.ApplyResources(Me.txtTint, "txtTint")
         Me.txtTint.Name = "txtTint"
-        Me.txtTint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Temperatura
-        Me.txtTint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.UnValoreDopoLaVirgola
-        Me.txtTint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.DecimaliPositivi
+        Me.txtTint.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
+        Me.txtTint.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtTint.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtTint.ValoreMaxValidazione = 0R
         Me.txtTint.ValoreMinValidazione = 0R
         '

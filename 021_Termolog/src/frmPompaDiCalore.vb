@@ -104,14 +104,14 @@ Public Class frmPompaDiCalore
                 If IsNothing(riscaldamento(i).generatori_XML) OrElse riscaldamento(i).generatori_XML.Count = 0 Then Continue For
                 For j = 0 To riscaldamento(i).generatori_XML.Count - 1
                     Select Case riscaldamento(i).generatori_XML(j).categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaConvenevlarix
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             _istanzaGeneratore.TemperaturaMandataProgetto = CType(riscaldamento(i).generatori_XML(j), clGeneratore_Gas_CombustibileFossile).TemperaturaMandataProgetto
                             _istanzaGeneratore.TemperaturaRitornoProgetto = CType(riscaldamento(i).generatori_XML(j), clGeneratore_Gas_CombustibileFossile).TemperaturaRitornoProgetto
                             _istanzaGeneratore.TemperaturaMediaProva = (_istanzaGeneratore.TemperaturaMandataProgetto + _istanzaGeneratore.TemperaturaRitornoProgetto) / 2
                             _istanzaGeneratore.TPozzoCaldo_RISC = (_istanzaGeneratore.TemperaturaMandataProgetto + _istanzaGeneratore.TemperaturaRitornoProgetto) / 2
                             _istanzaGeneratore.TPozzoCaldo_ACS = 55
                             Exit For
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDICaloreElettrica, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDICaloreGas
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                             _istanzaGeneratore.TemperaturaMandataProgetto = CType(riscaldamento(i).generatori_XML(j), clPompaDiCalore).TemperaturaMandataProgetto
                             _istanzaGeneratore.TemperaturaRitornoProgetto = CType(riscaldamento(i).generatori_XML(j), clPompaDiCalore).TemperaturaRitornoProgetto
@@ -120,7 +120,7 @@ Public Class frmPompaDiCalore
                             _istanzaGeneratore.TPozzoCaldo_RISC = (_istanzaGeneratore.TemperaturaMandataProgetto + _istanzaGeneratore.TemperaturaRitornoProgetto) / 2
                             _istanzaGeneratore.TPozzoCaldo_ACS = 55
                             Exit For
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                             _istanzaGeneratore.TemperaturaMandataProgetto = CType(riscaldamento(i).generatori_XML(j), clGeneratore_Biomassa).TemperaturaMandataProgetto
                             _istanzaGeneratore.TemperaturaRitornoProgetto = CType(riscaldamento(i).generatori_XML(j), clGeneratore_Biomassa).TemperaturaRitornoProgetto
                             _istanzaGeneratore.TemperaturaMediaProva = (_istanzaGeneratore.TemperaturaMandataProgetto + _istanzaGeneratore.TemperaturaRitornoProgetto) / 2
@@ -159,13 +159,13 @@ Public Class frmPompaDiCalore
         ' Reversibile selects which instance receives the cooling values; either way that instance
         ' is marked with the cooling service.
         If Reversibile Then
-            CtrPompaDiCalore1.istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+            CtrPompaDiCalore1.istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
             CtrPompaDiCalore1.istanzaGeneratoreRev.RAFF_Tint = txtTint.Value
             CtrPompaDiCalore1.istanzaGeneratoreRev.RAFF_Test = txtTest.Value
             CtrPompaDiCalore1.istanzaGeneratoreRev.RAFF_bool_Test_Fissa = chkTEsternaFissa.Checked
         Else
-            CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+            CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
             CtrPompaDiCalore1.istanzaGeneratore.RAFF_Tint = txtTint.Value
             CtrPompaDiCalore1.istanzaGeneratore.RAFF_Test = txtTest.Value
@@ -446,9 +446,9 @@ Public Class frmPompaDiCalore
 
         PanelPortataAriaTrattata.Visible = False
 
-        If CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento Then
-            PanelPortataAriaTrattata.Visible = (index = clPompaDiCalore.E_FonteEnergia.ARIA_ARIA _
-                                                        Or index = clPompaDiCalore.E_FonteEnergia.ARIA_ACQUA)
+        If CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
+            PanelPortataAriaTrattata.Visible = (index = clPompaDiCalore.E_FonteEnergia.AriaEsterna _
+                                                        Or index = clPompaDiCalore.E_FonteEnergia.AriaEsterna)
         End If
 
 
@@ -496,11 +496,11 @@ Public Class frmPompaDiCalore
         ' The percentage is editable only for the hot-water service with the endothermic box
         ' checked. Tag keeps the service test alone.
         CtrPompaDiCalore1.txtPercentualeRecuperabile.Enabled =
-            CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS _
+            CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W _
             And CtrPompaDiCalore1.chkEndotermico.Checked
 
         CtrPompaDiCalore1.txtPercentualeRecuperabile.Tag =
-            (CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS)
+            (CtrPompaDiCalore1.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
 
 
         If CtrPompaDiCalore1.istanzaGeneratore.Serve_H AndAlso CtrPompaDiCalore1.istanzaGeneratore.Serve_C Then
@@ -572,7 +572,7 @@ Public Class frmPompaDiCalore
                     ' Teta_s.
                     txtTPozzoCaldo_ACS.Value = Edificio.Accumuli.Find(CtrPompaDiCalore1.istanzaGeneratore.GUID_ACCUMULO_2013).Teta_s
                 Else
-                    If CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.ARIA_ARIA Or CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.ARIA_ARIA Then
+                    If CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna Or CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna Then
                         MsgBox(My.Resources.E_necessario_impostare_l_accum, vbInformation, My.Resources.Attenzione)
                     End If
                     ' Without a storage the field is left at 0, which the hot-water check rejects
@@ -595,7 +595,7 @@ Public Class frmPompaDiCalore
             ' storage temperature or 0. Any other type is computed, so the box is disabled and
             ' shows the computed text. Other fluids default to 20, the lowest value the check
             ' accepts.
-            If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.R410A Then
+            If CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.x_aria Then
                 If CtrPompaDiCalore1.TipoPozzoCaldo = 0 Then '------ acqua
                     txtTPozzoCaldo_Riscaldamento.Enabled = True
                     If IsEmpty Then
@@ -644,7 +644,7 @@ Public Class frmPompaDiCalore
 
         For Each t As Generatore In generatori
 
-            If t.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.PompaCalore Then
+            If t.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE Then
                 If CtrPompaDiCalore1.istanzaGeneratore.TipoPompa = t.PompaCalore_Tipo Then
                     lstItem = New ListViewItem(t.Marca)
                     lstItem.Tag = t.Id
@@ -702,7 +702,7 @@ Public Class frmPompaDiCalore
                     CtrPompaDiCalore1.istanzaGeneratoreRev.FromXMLNew(generatore.PompaCalore)
                     CtrPompaDiCalore1.istanzaGeneratoreRev.categoria = categoria
                     CtrPompaDiCalore1.istanzaGeneratoreRev.GUID_appartenenza = IDAppartenenza_Rev
-                    CtrPompaDiCalore1.istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                    CtrPompaDiCalore1.istanzaGeneratoreRev.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
 
                     CtrPompaDiCalore1.istanzaGeneratoreRev.Marca = generatore.Marca
                     CtrPompaDiCalore1.istanzaGeneratoreRev.Modello = generatore.Nome
@@ -745,7 +745,7 @@ Public Class frmPompaDiCalore
         On Error Resume Next
         Dim cc As cl_CentraleTermica = ClGlobal.edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Find(CtrPompaDiCalore1.istanzaGeneratore.GUID_appartenenza)
 
-        Using formArchivio As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.PompaCalore, , True, False, cc, False)
+        Using formArchivio As New ArchiviUI.frmGeneratoriNew(True, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE, , True, False, cc, False)
 
                 formArchivio.StoSelezionandoGeneratore = True
                 ' The archive is limited to reversible models when a reversible instance exists,

@@ -34,7 +34,7 @@ Public Class frmPreStampaBACS
         '	Imposta il tecnico certificatore
         LookupCertificatore.Margin = New System.Windows.Forms.Padding(1, 3, 3, 3)
         LookupCertificatore.AbilitaAggiunta = False
-        LookupCertificatore.SoggettoSuggerito = clAnagrafica.E_TIPO_SOGGETTO.PERSONA_FISICA_O_GIURIDICA
+        LookupCertificatore.SoggettoSuggerito = clAnagrafica.E_TIPO_SOGGETTO.Certificatore
 
         '	Aggiunge l'UI "edificio"
         Dim uiEle As New clElementoComboInfoAggiuntiva
@@ -57,9 +57,9 @@ Public Class frmPreStampaBACS
 
         cmbOggettoAttestato.BeginUpdate()
         cmbOggettoAttestato.Items.Clear()
-        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.A_2016))
-        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.b_2017))
-        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.Esportazione_GBXML))
+        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO))
+        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE))
+        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA))
         ' This is only a default. Mostra runs later, on Load, and replaces it with the project's
         ' saved subject by matching text.
         cmbOggettoAttestato.SelectedIndex = 1
@@ -78,11 +78,11 @@ Public Class frmPreStampaBACS
 
         '	Tipologia di intervento:  Nuovo edificio / Ristrutturazione edificio / Modifica BACS pre-esistente
         Select Case istanzaBACS.TipologiaIntervento
-            Case BACS.E_INTERVENTO_BACS.Nuovo
+            Case BACS.E_INTERVENTO_BACS.NuovoEdificio
                 chkNuovo.Checked = True
             Case BACS.E_INTERVENTO_BACS.Ristrutturazione
                 chkRistrutturazione.Checked = True
-            Case BACS.E_INTERVENTO_BACS.Modifica
+            Case BACS.E_INTERVENTO_BACS.ModificaEsistente
                 chkModifica.Checked = True
             Case BACS.E_INTERVENTO_BACS.Altro
                 chkAltro.Checked = True
@@ -134,11 +134,11 @@ Public Class frmPreStampaBACS
         '	Tipologia di intervento:  Nuovo edificio / Ristrutturazione edificio / Modifica BACS pre-esistente
         Select Case True
             Case chkNuovo.Checked
-                istanzaBACS.TipologiaIntervento = BACS.E_INTERVENTO_BACS.Nuovo
+                istanzaBACS.TipologiaIntervento = BACS.E_INTERVENTO_BACS.NuovoEdificio
             Case chkRistrutturazione.Checked
                 istanzaBACS.TipologiaIntervento = BACS.E_INTERVENTO_BACS.Ristrutturazione
             Case chkModifica.Checked
-                istanzaBACS.TipologiaIntervento = BACS.E_INTERVENTO_BACS.Modifica
+                istanzaBACS.TipologiaIntervento = BACS.E_INTERVENTO_BACS.ModificaEsistente
             Case chkAltro.Checked
                 istanzaBACS.TipologiaIntervento = BACS.E_INTERVENTO_BACS.Altro
                 istanzaBACS.InterventoAltro = txtAltro.Text

@@ -716,7 +716,7 @@ Public Class frmPrestampaAsseverazione
 
             ' gb_Strutture is 1-based, running from 1 to gb_numStrutture.
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURASuTerra Then
+                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
                     If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                         Dim pv As PavimentoPerStampa
                         pv = New PavimentoPerStampa(Me.p_prog.SoloCERTIFICAZIONE, p_prog, CStr(p_prog.IstanzaProprieta.gb_Strutture(i).id), p_folderTemp)
@@ -744,20 +744,20 @@ Public Class frmPrestampaAsseverazione
                 For Each sc As Scenario In Me.pScenari
                     If sc.HaSostituzioneDiStruttura() Then
                         For d As Integer = 0 To sc.Sostituzioni.Count - 1
-                            If sc.Sostituzioni(d).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA Then
+                            If sc.Sostituzioni(d).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
 
                                 Select Case sc.Sostituzioni(d).TipoStruttura
-                                    Case Sostituzione.E_TIPO_STRUTTURAS.FINESTRA
+                                    Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                         If Not serramenti_sostituiti_FinoSuperBonus.Contains(sc.Sostituzioni(d).IdDopo) Then
                                             serramenti_sostituiti_FinoSuperBonus.Add(sc.Sostituzioni(d).IdDopo)
                                         End If
 
-                                    Case Sostituzione.E_TIPO_STRUTTURAS.PARETEVERTICALE,
-                                         Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO,
-                                         Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO,
-                                         Sostituzione.E_TIPO_STRUTTURAS.STRUTTURA_SuTerra,
-                                         Sostituzione.E_TIPO_STRUTTURAS.PARETEVERTICALEADIACENTEAUNLOCALENONRISCALDATO,
-                                         Sostituzione.E_TIPO_STRUTTURAS.PARETEVERTICALEADIACENTEAUNAMBIENTEAMBIENTICLIMATIZZATI
+                                    Case Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                                         If sc.Sostituzioni(d).IdDopo > 0 Then
                                             If Not strutture_sostituite_FinoSuperBonus.Contains(sc.Sostituzioni(d).IdDopo) Then
                                                 strutture_sostituite_FinoSuperBonus.Add(sc.Sostituzioni(d).IdDopo)
@@ -792,7 +792,7 @@ Public Class frmPrestampaAsseverazione
             End If
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURAPRECALCOLATA Then
+                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                     ' A precalculated structure is printed if it is used or if a scenario
                     ' demolishes it.
                     If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse strutture_demolite_FinoSuperBonus.Contains(p_prog.IstanzaProprieta.gb_Strutture(i).id) Then
@@ -822,10 +822,10 @@ Public Class frmPrestampaAsseverazione
             End If
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURAOPACA Or p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURAOPACHEVERSOTERRA Then
+                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
                     ' Structures of transparent-component type are left out here; windows have
                     ' their own section.
-                    If p_prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.COMPONENTETRASPARENTE Then
+                    If p_prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 
 
                         ' An ordinary opaque structure is printed if it is used or if it is the
@@ -864,7 +864,7 @@ Public Class frmPrestampaAsseverazione
 
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRCOMPONENTETRASPARENTE Then
+                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                     If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse serramenti_sostituiti_FinoSuperBonus.Contains(p_prog.IstanzaProprieta.gb_Strutture(i).id) Then
 
                         Dim ce As FinestraPerStampa
@@ -885,7 +885,7 @@ Public Class frmPrestampaAsseverazione
 
         ' The bridge list is read once and shared by the standard and FEM sections.
         If chkPontiTermici.Checked OrElse chkPontiTermiciFEM.Checked Then
-            LPT.RetrieveFromDB(Strumenti.Programma.Nome_dbRelazioneCorrente(p_folderTemp), clCollezionePontiTermici.E_ORDINA_PONTI.tipo, "", False, False, False)
+            LPT.RetrieveFromDB(Strumenti.Programma.Nome_dbRelazioneCorrente(p_folderTemp), clCollezionePontiTermici.E_ORDINA_PONTI.codice_asc, "", False, False, False)
         End If
 
         If chkPontiTermici.Checked Then
@@ -900,7 +900,7 @@ Public Class frmPrestampaAsseverazione
 
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTOTERMICO Then
+                If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                     If p_prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
 
                         Dim PTCorrente As PonteTermico = Nothing
@@ -920,7 +920,7 @@ Public Class frmPrestampaAsseverazione
                         pt = New PonteTermicoPerStampa(p_prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(p_folderTemp), p_prog, p_folderTemp)
                         ' Bridges calculated with the regional table method use a separate print
                         ' routine.
-                        If pt.MetodoCalcolo = PonteTermico.TIPO_CALCOLO.Prospetto_Regione Then
+                        If pt.MetodoCalcolo = PonteTermico.TIPO_CALCOLO.ABACO_CESTEC Then
                             pt.StampaAbacoRegione()
                         Else
                             pt.Stampa()

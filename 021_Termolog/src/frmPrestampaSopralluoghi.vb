@@ -19,7 +19,7 @@ Public Class frmPrestampaSopralluoghi
         On Error Resume Next
 
         LookupCertificatore.AbilitaAggiunta = False
-        LookupCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.TecnicoCittadinoCertificatore
+        LookupCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Certificatore
         InitToolstrip()
         InitTree()
 

@@ -250,7 +250,7 @@ Public Class frmSACE_AQE
         Dim _anno_riconstr_dati_solare_termico As Integer
 
         Dim pPcEstesa As New TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate(TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, False)
-        pPcEstesa.RetrieveFromDB(Nothing, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.PC_Estesa, TERMOLOG.Archivi.ClGlobal.edificio, String.Empty, False, False, False)
+        pPcEstesa.RetrieveFromDB(Nothing, TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, TERMOLOG.Archivi.ClGlobal.edificio, String.Empty, False, False, False)
 
         For i = 0 To TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche.Count - 1
             If TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).ServeUI(GUID, pPcEstesa) Then
@@ -262,8 +262,8 @@ Public Class frmSACE_AQE
                 End If
 
                 For j = 0 To TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML.Count - 1
-                    If (TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Aria) _
-                        OrElse (TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_AcquaGlicolata) Then
+                    If (TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) _
+                        OrElse (TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) Then
                         txtAnnoRinn.Enabled = True
                         ' Strict > keeps the first of equally powered pumps. Example: pumps of 8
                         ' kW (2015) and 12 kW (2018) give 2018.

@@ -440,7 +440,7 @@ Partial Class frmSACE_ER_2016
         '
         'gridStrutture
         '
-        Me.gridStrutture.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.WhenSelectCellIfVisible
+        Me.gridStrutture.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.None
         Me.gridStrutture.AllowDrop = True
         GridBaseStyle1.Name = "Header"
         GridBaseStyle1.StyleInfo.Borders.Bottom = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid)
@@ -467,7 +467,7 @@ Partial Class frmSACE_ER_2016
             Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ResizeCells) _
             Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.SelectCells) _
             Or Syncfusion.Windows.Forms.Grid.GridControllerOptions.ExcelLikeSelection), Syncfusion.Windows.Forms.Grid.GridControllerOptions)
-        Me.gridStrutture.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.ThickDoubleStraight
+        Me.gridStrutture.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Double
         Me.gridStrutture.DefaultRowHeight = 20
         resources.ApplyResources(Me.gridStrutture, "gridStrutture")
         Me.gridStrutture.ForeColor = System.Drawing.SystemColors.ControlText

@@ -445,9 +445,9 @@ Public Class frmSACE_ER_2016
 
 
             Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(idstruttura).Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.CASSONETTO, clProprietaProgetto.E_TIPO_STRUTTURA.CHIUSURA_OPACA
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.CASSONETTO, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(idstruttura).TipoOpaca
-                        Case clProprietaProgetto.E_TIPO_OPACA.MURO_ESTERNO_OMOGENEO
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
 
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
@@ -463,7 +463,7 @@ Public Class frmSACE_ER_2016
                                 gridStrutture.Item(j, 3).Text = ""
                             End If
 
-                        Case clProprietaProgetto.E_TIPO_OPACA.TETTO, clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO_VERSO_AMBIENTI_NON_CONTROLLATI
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA, clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 3 '3=pavimenti e coperture
@@ -478,7 +478,7 @@ Public Class frmSACE_ER_2016
                                 gridStrutture.Item(j, 3).Text = ""
                             End If
 
-                        Case clProprietaProgetto.E_TIPO_OPACA.NON_SPECIFICATO
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 2 '2=muro
@@ -493,7 +493,7 @@ Public Class frmSACE_ER_2016
                                 gridStrutture.Item(j, 3).Text = ""
                             End If
 
-                        Case clProprietaProgetto.E_TIPO_OPACA.TERRA
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 4 '4=basamento
@@ -509,7 +509,7 @@ Public Class frmSACE_ER_2016
                                 gridStrutture.Item(j, 3).Text = ""
                             End If
 
-                        Case clProprietaProgetto.E_TIPO_OPACA.SOLAIO_CONTROTERRA
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 2
@@ -529,7 +529,7 @@ Public Class frmSACE_ER_2016
 
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
                     Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(idstruttura).TipoPrecalcolata
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.CHIUSURA_OPACA_SUPERIORE
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 2
@@ -550,7 +550,7 @@ Public Class frmSACE_ER_2016
                             End If
 
 
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA_VERSO_ESTERNO, clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO_VERSO_AMBIENTE_NON_CONTROLLATO
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 3
@@ -584,7 +584,7 @@ Public Class frmSACE_ER_2016
                             End If
 
 
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO_TERRA 'vale solo per terra
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO 'vale solo per terra
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 4
@@ -601,7 +601,7 @@ Public Class frmSACE_ER_2016
                             End If
 
 
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO_VERSO_AMBIENTE_NON_CONTROLLATO
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 2
@@ -618,7 +618,7 @@ Public Class frmSACE_ER_2016
 
                     End Select
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.PILASTRO
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     'solo terra
                     gridStrutture.RowCount += 1
                     Dim j As Integer = gridStrutture.RowCount
@@ -640,7 +640,7 @@ Public Class frmSACE_ER_2016
 
         Next
 
-        Dim eStyle As Syncfusion.Windows.Forms.Grid.GridBorder = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.ThickSolid, Color.Silver)
+        Dim eStyle As Syncfusion.Windows.Forms.Grid.GridBorder = New Syncfusion.Windows.Forms.Grid.GridBorder(Syncfusion.Windows.Forms.Grid.GridBorderStyle.Thick, Color.Silver)
         gridStrutture.Item(0, 1).Borders.Left = eStyle
 
         ' The exclusive choice list only accepts listed values. Column 3 stays editable only on

@@ -86,15 +86,15 @@ Public Class frmSI_Nuovo
     Private Sub Visualizza_Panel_Aeraulico()
         On Error Resume Next
 
-        Panel_Aeraulico.Visible = (cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico))
+        Panel_Aeraulico.Visible = (cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico))
     End Sub
     Private Sub Visualizza_Panel_Polivalente()
         On Error Resume Next
 
         ' Multivalent options apply only to air or direct systems. Even then they are hidden
         ' unless the service is heating and the project enables multivalent optimisation.
-        Panel_Polivalente.Visible = (cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico) OrElse cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto))
-        If pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno Then
+        Panel_Polivalente.Visible = (cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico) OrElse cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto))
+        If pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
             Panel_Polivalente.Visible = False
         End If
 
@@ -107,10 +107,10 @@ Public Class frmSI_Nuovo
 
         ' For hot water the panel is forced visible below regardless of the combo, since hydronic
         ' is the only type offered.
-        Panel_Idronico.Visible = (cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria))
+        Panel_Idronico.Visible = (cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
                 ' Only heating offers the tabular-plus-detailed method. Recirculation is hidden
                 ' and cleared so a stale value is not saved.
@@ -119,7 +119,7 @@ Public Class frmSI_Nuovo
                 chkIdronico_ConRicircolo.Visible = False
                 chkIdronico_ConRicircolo.Checked = False
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
 
                 Panel_Idronico.Visible = True
                 chkIdronico_ConRicircolo.Visible = True
@@ -127,7 +127,7 @@ Public Class frmSI_Nuovo
                 RadioIdronicoH_Tabellare_piu_Dettagliato.Checked = False
                 Me.tipAnalitico.Visible = False
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
 
                 chkIdronico_ConRicircolo.Visible = False
                 chkIdronico_ConRicircolo.Checked = False
@@ -142,7 +142,7 @@ Public Class frmSI_Nuovo
 
         ' Recirculation is tied to the detailed method only for hot water. Leaving detailed clears
         ' it, which is why Registra saves it only in that branch.
-        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316 Then
+        If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.W Then
             If RadioIdronico_Dettagliato.Checked = True Then
                 chkIdronico_ConRicircolo.Enabled = True
             Else
@@ -195,9 +195,9 @@ Public Class frmSI_Nuovo
 
         ' Each type button uses the same image checked and unchecked. Selection is shown through
         ' the back colour set in RadioButton1_CheckedChanged instead.
-        Call InitRadioSI(Me.RadioIdronico, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria)
-        Call InitRadioSI(Me.RadioAria, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico)
-        Call InitRadioSI(Me.RadioDiretto, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto)
+        Call InitRadioSI(Me.RadioIdronico, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+        Call InitRadioSI(Me.RadioAria, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+        Call InitRadioSI(Me.RadioDiretto, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
 
         ToolTip1.SetToolTip(Me.RadioIdronico, "●" & My.Resources._Il_sistema_impiantistico_ad_a)
         ToolTip1.SetToolTip(Me.RadioAria, "●" & My.Resources._Il_sistema_impiantistico_dire)
@@ -211,11 +211,11 @@ Public Class frmSI_Nuovo
         cmbTipologiaPolivalente.Items.Add("Controllo automatico dell’aria comburente")
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 Me.Text = My.Resources.Sistema_impiantistico_Riscalda0
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 Me.Text = My.Resources.Sistema_impiantistico_ACS0
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 Me.Text = My.Resources.Sistema_impiantistico_Raffresc0
         End Select
 
@@ -224,19 +224,19 @@ Public Class frmSI_Nuovo
         Dim CENTRALIZZATO_PER_SERVIZIO As Boolean = False
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 CENTRALIZZATO_PER_SERVIZIO = pEdificio.CENTRALIZZATO_Riscaldamento
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria))
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico))
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto))
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico))
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto))
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 CENTRALIZZATO_PER_SERVIZIO = pEdificio.CENTRALIZZATO_Raffrescamento
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria))
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico))
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto))
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico))
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto))
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 CENTRALIZZATO_PER_SERVIZIO = pEdificio.CENTRALIZZATO_ACS
-                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria))
+                cmbTipoSI.Items.Add(Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico))
         End Select
         ' No type is preselected here. Mostra selects the stored type later, in Shown.
         cmbTipoSI.SelectedIndex = -1
@@ -244,9 +244,9 @@ Public Class frmSI_Nuovo
         chkRipartizione.Visible = CENTRALIZZATO_PER_SERVIZIO AndAlso pProgettoCorrente.IsLombardia
         tipRipartizione.Visible = CENTRALIZZATO_PER_SERVIZIO AndAlso pProgettoCorrente.IsLombardia
         ' Hot water supports only hydronic systems, so the air and direct buttons are hidden.
-        RadioAria.Visible = pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
-        RadioDiretto.Visible = pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
-        lblDistribuzioneTab.Visible = (pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316) AndAlso pProgettoCorrente.IsLombardia
+        RadioAria.Visible = pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.W
+        RadioDiretto.Visible = pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.W
+        lblDistribuzioneTab.Visible = (pSingoloServizio <> Archivi.clDati.E_SINGOLO_SERVIZIO.W) AndAlso pProgettoCorrente.IsLombardia
     End Sub
 
     ''' <summary>
@@ -262,13 +262,13 @@ Public Class frmSI_Nuovo
         radio.BackgroundStyle.BorderWidth = 2
 
         Select Case e
-            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria
+            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                 radio.CheckBoxImageChecked = Archivi.My.Resources.Resources.idronico_caldo_24
                 radio.CheckBoxImageUnChecked = Archivi.My.Resources.Resources.idronico_caldo_24
-            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico
+            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                 radio.CheckBoxImageChecked = Archivi.My.Resources.Resources.aeraulico_caldo_24
                 radio.CheckBoxImageUnChecked = Archivi.My.Resources.Resources.aeraulico_caldo_24
-            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto
+            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                 radio.CheckBoxImageChecked = Archivi.My.Resources.Resources.diretto_caldo_24
                 radio.CheckBoxImageUnChecked = Archivi.My.Resources.Resources.diretto_caldo_24
         End Select
@@ -288,19 +288,19 @@ Public Class frmSI_Nuovo
         Dim ACList2 As AutoCompleteStringCollection = New AutoCompleteStringCollection()
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 For ii As Integer = 0 To pEdificio.SistemiImpiantistici_H.Count - 1
                     ACList.Add(pEdificio.SistemiImpiantistici_H.Item(ii).Nome)
                     ACList2.Add(pEdificio.SistemiImpiantistici_H.Item(ii).Codice)
                 Next
                 txtNome.Text = My.Resources.Sistema_impiantistico_Riscalda
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 For ii As Integer = 0 To pEdificio.SistemiImpiantistici_W.Count - 1
                     ACList.Add(pEdificio.SistemiImpiantistici_W(ii).Nome)
                     ACList2.Add(pEdificio.SistemiImpiantistici_W(ii).Codice)
                 Next
                 txtNome.Text = My.Resources.Sistema_impiantistico_ACS
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 For ii As Integer = 0 To pEdificio.SistemiImpiantistici_C.Count - 1
                     ACList.Add(pEdificio.SistemiImpiantistici_C(ii).Nome)
                     ACList2.Add(pEdificio.SistemiImpiantistici_C(ii).Codice)
@@ -330,17 +330,17 @@ Public Class frmSI_Nuovo
             NuovoInserimento = True
             chkAttivaSI.Visible = True
             Select Case pSingoloServizio
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                     pSI = New cl_SistemaImpiantistico_H
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                     pSI = New cl_SistemaImpiantistico_W
                     ' The activation box is never shown for hot water, so Mostra does not check
                     ' it.
                     chkAttivaSI.Visible = False
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                     pSI = New cl_SistemaImpiantistico_C
             End Select
-            pSI.Nome = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria)
+            pSI.Nome = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
             pSI.Codice = cl_SistemaImpiantistico.CreaCodice_Default(pEdificio, pSingoloServizio)
             pSI.RipartizioneAutomaticaCENED = True
         End If
@@ -357,10 +357,10 @@ Public Class frmSI_Nuovo
                 Zona.readFromDB(Nothing, pProgettoCorrente.IstanzaProprieta.gb_Zone(iZona).id, True, False)
                 For Each loc As clLocale_11300 In Zona.collLocali
                     Dim locVentServ As clLocale_Ventilazione_Servizio
-                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno Then
-                        locVentServ = loc.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.e_ric)
+                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.H Then
+                        locVentServ = loc.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                         If locVentServ.boolVentilazioneMeccanica Then
-                            If locVentServ.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.e_Meccanica_canale Then
+                            If locVentServ.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                                 RadioAria.Enabled = True
                                 ' Exit For here only leaves the room loop. The check after it ends
                                 ' the zone loop as soon as one match is found.
@@ -368,10 +368,10 @@ Public Class frmSI_Nuovo
                             End If
                         End If
                     End If
-                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165 Then
-                        locVentServ = loc.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.e_raff)
+                    If pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.C Then
+                        locVentServ = loc.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                         If locVentServ.boolVentilazioneMeccanica Then
-                            If locVentServ.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.e_Meccanica_canale Then
+                            If locVentServ.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                                 RadioAria.Enabled = True
                                 Exit For
                             End If
@@ -428,7 +428,7 @@ Public Class frmSI_Nuovo
         ' and normalisation used when saving. When editing, the system itself is skipped by GUID.
         ' A system matching on name is reported as a name clash, even if its code matches too.
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 For Each sOld As cl_SistemaImpiantistico_H In pEdificio.SistemiImpiantistici_H
                     If NuovoInserimento Then
                         If sOld.Nome = ControlliStringhe.controlloStringaDaRegistrare(Trim(txtNome.Text), False) Then
@@ -452,7 +452,7 @@ Public Class frmSI_Nuovo
                         End If
                     End If
                 Next
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 For Each sOld As cl_SistemaImpiantistico_W In pEdificio.SistemiImpiantistici_W
                     If NuovoInserimento Then
                         If sOld.Nome = ControlliStringhe.controlloStringaDaRegistrare(Trim(txtNome.Text), False) Then
@@ -476,7 +476,7 @@ Public Class frmSI_Nuovo
                         End If
                     End If
                 Next
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 For Each sOld As cl_SistemaImpiantistico_C In pEdificio.SistemiImpiantistici_C
                     If NuovoInserimento Then
                         If sOld.Nome = ControlliStringhe.controlloStringaDaRegistrare(Trim(txtNome.Text), False) Then
@@ -518,7 +518,7 @@ Public Class frmSI_Nuovo
         ' The warning appears only when an existing air system stays air and its mixed air-water
         ' flag is toggled. Answering No cancels the save.
         If Not NuovoInserimento And SI_Esistente_Aeraulico Then
-            If cl_SistemaImpiantistico.Tipologia_DaString_aEnum(cmbTipoSI.Text) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico Then
+            If cl_SistemaImpiantistico.Tipologia_DaString_aEnum(cmbTipoSI.Text) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
                 If pSI.Aeraulico_bool_ImpiantoMistoAriaAcqua <> chkAeraulico_MistoAriaAcqua.Checked Then
                     If MsgBox(My.Resources.Attenzione_Modificando_la_tipo & Chr(13) & My.Resources.Confermi_le_modifiche_inserite, MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "TERMOLOG") = MsgBoxResult.No Then
                         Return False
@@ -534,12 +534,12 @@ Public Class frmSI_Nuovo
         ' warning and 29 is refused. Cooling without mixing needs at most 26. Mixed cooling
         ' rejects below 26 and warns from 26 to below 28. The control itself limits input to 10 to
         ' 30.
-        If cl_SistemaImpiantistico.Tipologia_DaString_aEnum(cmbTipoSI.Text) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico Then
+        If cl_SistemaImpiantistico.Tipologia_DaString_aEnum(cmbTipoSI.Text) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
 
             If IsNumeric(txtAeraulico_TemperaturaImmissioneAria.Value) Then valNuovaTemperatura = Convert.ToSingle(txtAeraulico_TemperaturaImmissioneAria.Value)
 
             Select Case pSingoloServizio
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
                     If Not chkAeraulico_MistoAriaAcqua.Checked AndAlso valNuovaTemperatura < 20 Then
                         MsgBox(My.Resources.La_temperatura_di_immissione_d, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
@@ -557,7 +557,7 @@ Public Class frmSI_Nuovo
                         End If
                     End If
 
-                Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+                Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
 
                     If Not chkAeraulico_MistoAriaAcqua.Checked AndAlso valNuovaTemperatura > 26 Then
                         MsgBox(My.Resources.La_temperatura_di_immissione_d0, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
@@ -590,18 +590,18 @@ Public Class frmSI_Nuovo
 
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 ' Only new systems are added. An edited system is the caller's object and is
                 ' changed in place. The remaining fields below are written to the same instance
                 ' after it is in the list.
                 If NuovoInserimento Then
                     pEdificio.SistemiImpiantistici_H.Add(pSI)
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If NuovoInserimento Then
                     pEdificio.SistemiImpiantistici_W.Add(pSI)
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If NuovoInserimento Then
                     pEdificio.SistemiImpiantistici_C.Add(pSI)
                 End If
@@ -617,21 +617,21 @@ Public Class frmSI_Nuovo
         pSI.Aeraulico_TemperaturaImmissioneAria = txtAeraulico_TemperaturaImmissioneAria.Value
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_H).DistribuzioneAeraulica, cl_Distribuzione_SI).boolSemplificatoAeraulico = RadioAeraulico_Semplificato.Checked
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_C).DistribuzioneAeraulica, cl_Distribuzione_SI).boolSemplificatoAeraulico = RadioAeraulico_Semplificato.Checked
         End Select
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 DirectCast(pSI, cl_SistemaImpiantistico_H).Polivalente = chkPolivalente.Checked
                 DirectCast(pSI, cl_SistemaImpiantistico_H).TipoPolivalente = cmbTipologiaPolivalente.SelectedIndex
         End Select
 
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
 
                 ' Tabular and detailed also clear the 2013 combined flag. Combined only sets that
                 ' flag and leaves boolTabellareIdronico as it was.
@@ -648,7 +648,7 @@ Public Class frmSI_Nuovo
                         End If
                     End If
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
 
                 If RadioIdronico_Tabellare.Checked Then
                     DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_W).Distribuzione, cl_Distribuzione_SI).boolTabellareIdronico = True
@@ -661,7 +661,7 @@ Public Class frmSI_Nuovo
                     End If
                 End If
 
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 If RadioIdronico_Tabellare.Checked Then
                     DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_C).DistribuzioneIdronica, cl_Distribuzione_SI).boolTabellareIdronico = True
                 Else
@@ -686,12 +686,12 @@ Public Class frmSI_Nuovo
         txtNome.Text = ControlliStringhe.controlloStringaDaVisualizzare(pSI.Nome)
 
         Select Case pSI.Tipologia
-            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria
-                cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria)
-            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico
-                cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico)
-            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto
-                cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto)
+            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
+                cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
+            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
+                cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
+            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
+                cmbTipoSI.Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
         End Select
 
         chkRipartizione.Checked = pSI.RipartizioneAutomaticaCENED
@@ -704,9 +704,9 @@ Public Class frmSI_Nuovo
         If pSI.Aeraulico_TemperaturaImmissioneAria >= txtAeraulico_TemperaturaImmissioneAria.Minimum AndAlso pSI.Aeraulico_TemperaturaImmissioneAria <= txtAeraulico_TemperaturaImmissioneAria.Maximum Then txtAeraulico_TemperaturaImmissioneAria.Value = New Decimal(pSI.Aeraulico_TemperaturaImmissioneAria)
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 RadioAeraulico_Semplificato.Checked = DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_H).DistribuzioneAeraulica, cl_Distribuzione_SI).boolSemplificatoAeraulico
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 RadioAeraulico_Semplificato.Checked = DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_C).DistribuzioneAeraulica, cl_Distribuzione_SI).boolSemplificatoAeraulico
         End Select
 
@@ -714,7 +714,7 @@ Public Class frmSI_Nuovo
         RadioAeraulico_Analitico.Checked = Not RadioAeraulico_Semplificato.Checked
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 chkPolivalente.Checked = DirectCast(pSI, cl_SistemaImpiantistico_H).Polivalente
                 ' Requires TipoPolivalente to be -1, 0 or 1 to match the two items added in the
                 ' constructor.
@@ -722,10 +722,10 @@ Public Class frmSI_Nuovo
         End Select
 
         Select Case pSingoloServizio
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 ' The distribution method is computed by QualeDistribuzione for the service and
                 ' project, not read from a single flag. Cooling has no combined option.
-                Select Case DirectCast(pSI, cl_SistemaImpiantistico_H).DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.e_ric, pProgettoCorrente)
+                Select Case DirectCast(pSI, cl_SistemaImpiantistico_H).DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.H, pProgettoCorrente)
                     Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_tabellare
                         RadioIdronico_Tabellare.Checked = True
                     Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_dettagliato
@@ -733,7 +733,7 @@ Public Class frmSI_Nuovo
                     Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_tabellare_piu_dettagliato
                         RadioIdronicoH_Tabellare_piu_Dettagliato.Checked = True
                 End Select
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 If DirectCast(DirectCast(pSI, cl_SistemaImpiantistico_W).Distribuzione, cl_Distribuzione_SI).boolTabellareIdronico Then
                     RadioIdronico_Tabellare.Checked = True
                     chkIdronico_ConRicircolo.Checked = False
@@ -741,8 +741,8 @@ Public Class frmSI_Nuovo
                     RadioIdronico_Dettagliato.Checked = True
                     chkIdronico_ConRicircolo.Checked = DirectCast(pSI, cl_SistemaImpiantistico_W).boolConRicircolo
                 End If
-            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
-                Select Case DirectCast(pSI, cl_SistemaImpiantistico_C).DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.e_raff, pProgettoCorrente)
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
+                Select Case DirectCast(pSI, cl_SistemaImpiantistico_C).DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.C, pProgettoCorrente)
                     Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_tabellare
                         RadioIdronico_Tabellare.Checked = True
                     Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_dettagliato
@@ -754,7 +754,7 @@ Public Class frmSI_Nuovo
         ' New heating and cooling systems start active. Hot water hides this box and leaves it
         ' unchecked.
         If NuovoInserimento Then
-            If Not pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.ACS_n_15316 Then
+            If Not pSingoloServizio = Archivi.clDati.E_SINGOLO_SERVIZIO.W Then
                 chkAttivaSI.Checked = True
             End If
 
@@ -793,20 +793,20 @@ Public Class frmSI_Nuovo
         ' heating or 26 for cooling, values that pass Registra's checks without mixing.
         If NuovoInserimento Then
             If sender Is RadioIdronico Then
-                txtNome.Text = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_idronico_aria)
+                txtNome.Text = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
             End If
             If sender Is RadioAria Then
-                txtNome.Text = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_aeraulico)
+                txtNome.Text = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
                 Select Case pSingoloServizio
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento_EN_15378_3_interno
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                         txtAeraulico_TemperaturaImmissioneAria.Value = 20
-                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento_n_12165
+                    Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                         txtAeraulico_TemperaturaImmissioneAria.Value = 26
 
                 End Select
             End If
             If sender Is RadioDiretto Then
-                txtNome.Text = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.e_impianto_diretto)
+                txtNome.Text = cl_SistemaImpiantistico.CreaNome_Default(pEdificio, pSingoloServizio, cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto)
             End If
         End If
     End Sub

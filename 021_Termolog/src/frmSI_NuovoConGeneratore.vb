@@ -371,15 +371,15 @@ Public Class frmSI_NuovoConGeneratore
             zr.readFromDB(Nothing, prog.IstanzaProprieta.gb_Zone(zone).id, True, False)
             For Each L As Edificio.clLocale_11300 In zr.collLocali
                 Dim vent_s As Edificio.clLocale_Ventilazione_Servizio
-                vent_s = L.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RISC)
+                vent_s = L.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
                 If vent_s.boolVentilazioneMeccanica Then
-                    If vent_s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.aria_primaria Then
+                    If vent_s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                         If Not s.Contains("H") Then s &= "H"
                     End If
                 End If
-                vent_s = L.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.RAFFR)
+                vent_s = L.collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
                 If vent_s.boolVentilazioneMeccanica Then
-                    If vent_s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.aria_primaria Then
+                    If vent_s.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata_impianto_climatizzazione Then
                         If Not s.Contains("C") Then s &= "C"
                     End If
                 End If

@@ -251,24 +251,24 @@ Public Class frmSI_Opzioni
 
         ' ESTIVO has no code, so b stays False and the grid stays empty.
         Select Case pSingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.INVERNALE
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 cmbFunzionamento.SelectedIndex = IIf(zona.boolSI_H_ConPriorita, 1, 0)
                 b = zona.boolSI_H_ConPriorita
-            Case clDati.E_SINGOLO_SERVIZIO.ESTIVO
-            Case clDati.E_SINGOLO_SERVIZIO.AC
+            Case clDati.E_SINGOLO_SERVIZIO.W
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 cmbFunzionamento.SelectedIndex = IIf(zona.boolSI_C_ConPriorita, 1, 0)
                 b = zona.boolSI_C_ConPriorita
         End Select
 
         Select Case pSingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.INVERNALE
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 For j = 0 To zona.Ramificazioni_H.Count - 1
                     If th.ContainsKey(zona.Ramificazioni_H(j).GUID_SI) Then Continue For
                     th.Add(zona.Ramificazioni_H(j).GUID_SI, zona.Ramificazioni_H(j).NPriorita_SI_utilizzato)
                 Next
-            Case clDati.E_SINGOLO_SERVIZIO.ESTIVO
+            Case clDati.E_SINGOLO_SERVIZIO.W
 
-            Case clDati.E_SINGOLO_SERVIZIO.AC
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 For j = 0 To zona.Ramificazioni_C.Count - 1
                     If th.ContainsKey(zona.Ramificazioni_C(j).GUID_SI) Then Continue For
                     th.Add(zona.Ramificazioni_C(j).GUID_SI, zona.Ramificazioni_C(j).NPriorita_SI_utilizzato)
@@ -290,11 +290,11 @@ Public Class frmSI_Opzioni
             sistImp = Nothing
 
             Select Case pSingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.INVERNALE
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     sistImp = pEdificio.SistemiImpiantistici_H.Find(t.Key)
-                Case clDati.E_SINGOLO_SERVIZIO.ESTIVO
+                Case clDati.E_SINGOLO_SERVIZIO.W
 
-                Case clDati.E_SINGOLO_SERVIZIO.AC
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     sistImp = pEdificio.SistemiImpiantistici_C.Find(t.Key)
             End Select
 
@@ -314,7 +314,7 @@ Public Class frmSI_Opzioni
             Else
             End If
             bAttiva = False
-            If pSingoloServizio = clDati.E_SINGOLO_SERVIZIO.INVERNALE Then
+            If pSingoloServizio = clDati.E_SINGOLO_SERVIZIO.H Then
                 For j = 0 To zona.Ramificazioni_H.Count - 1
                     If zona.Ramificazioni_H(j).GUID_SI = sistImp.GUID AndAlso zona.Ramificazioni_H(j).boolAttiva_2013 Then bAttiva = True : Exit For
                 Next
@@ -337,18 +337,18 @@ Public Class frmSI_Opzioni
 
             GridControl1.Item(Npriorita, 3).Text = Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(sistImp.Tipologia)
             Select Case pSingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.INVERNALE
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     Select Case sistImp.Tipologia
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_ARIA : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.aeraulico_caldo_16
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_DIRETTO : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.diretto_caldo_16
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_IDRONICO : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.idronico_caldo_16
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.aeraulico_caldo_16
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.diretto_caldo_16
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.idronico_caldo_16
                     End Select
-                Case clDati.E_SINGOLO_SERVIZIO.ESTIVO
-                Case clDati.E_SINGOLO_SERVIZIO.AC
+                Case clDati.E_SINGOLO_SERVIZIO.W
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     Select Case sistImp.Tipologia
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_ARIA : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.aeraulico_freddo_16
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_DIRETTO : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.diretto_freddo_16
-                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.IMPIANTO_IDRONICO : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.idronico_freddo_16
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.aeraulico_freddo_16
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.diretto_freddo_16
+                        Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : GridControl1.Item(Npriorita, 3).BackgroundImage = My.Resources.Resources.idronico_freddo_16
                     End Select
             End Select
             GridControl1.Item(Npriorita, 3).BackgroundImageMode = Syncfusion.Windows.Forms.Grid.GridBackgroundImageMode.ScaleContent
@@ -396,10 +396,10 @@ Public Class frmSI_Opzioni
         zona.readFromDB(Nothing, pElencoIDZone(pOldIdZona), False, False)
 
         Select Case pSingoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.INVERNALE
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 zona.boolSI_H_ConPriorita = cmbFunzionamento.SelectedIndex = 1
-            Case clDati.E_SINGOLO_SERVIZIO.ESTIVO
-            Case clDati.E_SINGOLO_SERVIZIO.AC
+            Case clDati.E_SINGOLO_SERVIZIO.W
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 zona.boolSI_C_ConPriorita = cmbFunzionamento.SelectedIndex = 1
         End Select
 
@@ -408,7 +408,7 @@ Public Class frmSI_Opzioni
         For i As Integer = 1 To GridControl1.RowCount
             gui_ramificazione = GridControl1.Item(i, 1).Tag
             Select Case pSingoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.INVERNALE
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     For j As Integer = 0 To zona.Ramificazioni_H.Count - 1
                         If zona.Ramificazioni_H(j).GUID_SI <> gui_ramificazione Then Continue For
                         ' In priority mode the rank from the column 2 tag is saved. In parallel
@@ -419,9 +419,9 @@ Public Class frmSI_Opzioni
                             zona.Ramificazioni_H(j).NPriorita_SI_utilizzato = i
                         End If
                     Next
-                Case clDati.E_SINGOLO_SERVIZIO.ESTIVO
+                Case clDati.E_SINGOLO_SERVIZIO.W
 
-                Case clDati.E_SINGOLO_SERVIZIO.AC
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     For j As Integer = 0 To zona.Ramificazioni_C.Count - 1
                         If zona.Ramificazioni_C(j).GUID_SI <> gui_ramificazione Then Continue For
                         If zona.boolSI_C_ConPriorita Then

@@ -27,19 +27,19 @@ Partial Public Class FrmStampaAutomatica
 
         ' Auto_Condominio and Archiviocss expect nomeFileoutput to be set already and show no
         ' dialog. Every other kind asks for a path, and canceling leaves the form open.
-        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.Auto_Condominio AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.Archiviocss Then
+        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
             Using FD As New SaveFileDialog
                 FD.Title = My.Resources.Seleziona_il_percorso_per_salv
                 ' This is the default name for any kind not overridden below, including both
                 ' certification kinds.
                 FD.FileName = "Stampa_Condominio_IndiciTermicaUtile" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC
-                If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Convenienza Then
+                If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.MODELLO2_15459 Then
                     FD.FileName = "Stampa_Convenienza_Economica" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC
                 End If
-                If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Diagnosi_Dinamica_PNRR Then
+                If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA Then
                     FD.FileName = "Stampa_Diagnosi_Dinamica" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC
                 End If
-                If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti_BonusFascali Then
+                If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.ADEMPIMENTI Then
                     FD.FileName = "Stampa_Adempimenti_Bonus_Fiscali" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC
                 End If
                 Dim MyFilter As String = ""
@@ -91,7 +91,7 @@ Partial Public Class FrmStampaAutomatica
         Dim ListaDiCheckbox As List(Of Boolean) = CtrStampaAutomatica1.CapitoliSelezionati
         ' For Archiviocss the progress maximum is the number of checked chapters. StampaTutto
         ' builds the whole report and returns the file name that is appended.
-        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Archiviocss Then
+        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
             pg.Maximum = 0
             For indexChk As Int16 = 0 To ListaDiCheckbox.Count - 1
                 If ListaDiCheckbox(indexChk) = True Then
@@ -114,12 +114,12 @@ Partial Public Class FrmStampaAutomatica
             End If
         Else
             Select Case cosastampo
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Documento_Asseveramento
+                Case Archivi.ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE
                     pg.Maximum = 20
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Asseveramento_Pratica_Bonus
+                Case Archivi.ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE
                     lbl.Text = My.Resources.Stampa_asseverazione
                     pg.Maximum = 70
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Auto_Condominio
+                Case Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE
                     forzaStampaSync = True
                     ' The 6 fixed steps are the increments at the dictionary loads, the building
                     ' output, the attachment update and the branch start, plus one step per unit.
@@ -129,10 +129,10 @@ Partial Public Class FrmStampaAutomatica
                     pg.Maximum = 6 + p_ed.UnitàImmobiliari.Count + list1volta_Templateinizio.Count +
                               listxUI_Template.Count * IIf(p_ed.CENTRALIZZATO_Riscaldamento, 1, p_ed.UnitàImmobiliari.Count) +
                               list1volta_Templatefine.Count
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Convenienza
+                Case Archivi.ClGlobal.E_COSA_STAMPO.MODELLO2_15459
                     lbl.Text = My.Resources.Stampa_modello_2
                     pg.Maximum = 20
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Diagnosi_Dinamica_PNRR
+                Case Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA
                     lbl.Text = "Stampa diagnosi dinamica"
                     pg.Maximum = 20
                     ' Daily averages and annual values are computed before the control receives
@@ -144,7 +144,7 @@ Partial Public Class FrmStampaAutomatica
                         w.New_Load()
                         w.EsportazioneGraficiStampa()
                     End Using
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti_BonusFascali
+                Case Archivi.ClGlobal.E_COSA_STAMPO.ADEMPIMENTI
                     pg.Maximum = 20
             End Select
 
@@ -226,8 +226,8 @@ Partial Public Class FrmStampaAutomatica
             ' covers Diagnosi and Convenienza, SoloBonusFiscali projects with more than one unit,
             ' and other projects with centralized heating.
             Dim isConvenienza As Boolean = False
-            If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Diagnosi_Dinamica_PNRR _
-            OrElse cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Convenienza Then
+            If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA _
+            OrElse cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.MODELLO2_15459 Then
                 isConvenienza = True
             End If
 
@@ -362,7 +362,7 @@ Partial Public Class FrmStampaAutomatica
 
                     ' A Diagnosi tied to a specific unit fills its fields from that unit;
                     ' otherwise the first unit is used.
-                    If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Diagnosi_Dinamica_PNRR _
+                    If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA _
                     AndAlso GUID_Diagnosi <> p_ed.GUID Then
                         Stampa_Datigenerali(p_ed.UnitàImmobiliari.Find(GUID_Diagnosi), dFromEd, dImposizioniFromEd, PHVpotenzaEffettiva, PHVsLorda)
                     Else
@@ -534,19 +534,19 @@ Partial Public Class FrmStampaAutomatica
 
         ' Statistics are logged only for Auto_Condominio. Projects that are not SuperBonus use the
         ' designer code with isSuperBonus False.
-        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Auto_Condominio _
+        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE _
         Then
             Dim nr_statistica As TERMOLOG.Strumenti.Statistica.E_STATISTICA
             Dim isSuperBonus As Boolean = False
             If Archivi.ClGlobal.prog.SuperBonusCertificatore Then
-                nr_statistica = Strumenti.Statistica.E_STATISTICA.PNRR_SuperBonus_Certificatore
+                nr_statistica = Strumenti.Statistica.E_STATISTICA.TERMOLOG_SUPERBONUS
                 isSuperBonus = True
             Else
                 If Archivi.ClGlobal.prog.SuperBonusProgettista Then
-                    nr_statistica = Strumenti.Statistica.E_STATISTICA.PNRR_SuperBonus_Progettista
+                    nr_statistica = Strumenti.Statistica.E_STATISTICA.TERMOLOG_SUPERBONUS
                     isSuperBonus = True
                 Else
-                    nr_statistica = Strumenti.Statistica.E_STATISTICA.PNRR_SuperBonus_Progettista
+                    nr_statistica = Strumenti.Statistica.E_STATISTICA.TERMOLOG_SUPERBONUS
                 End If
             End If
             Strumenti.Statistica.Stat_L10(nr_statistica,
@@ -556,13 +556,13 @@ Partial Public Class FrmStampaAutomatica
 
         If nr_allegati > 0 Then
             Select Case cosastampo
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Auto_Condominio,
-                     Archivi.ClGlobal.E_COSA_STAMPO.Archiviocss,
-                     Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti_BonusFascali
+                Case Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE,
+                     Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE,
+                     Archivi.ClGlobal.E_COSA_STAMPO.ADEMPIMENTI
                     lbl.Text = My.Resources.Stampa_allegati_relazione
-                Case Archivi.ClGlobal.E_COSA_STAMPO.Asseveramento_Pratica_Bonus,
-                         Archivi.ClGlobal.E_COSA_STAMPO.Convenienza,
-                         Archivi.ClGlobal.E_COSA_STAMPO.Diagnosi_Dinamica_PNRR
+                Case Archivi.ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE,
+                         Archivi.ClGlobal.E_COSA_STAMPO.MODELLO2_15459,
+                         Archivi.ClGlobal.E_COSA_STAMPO.DIAGNOSI_DINAMICA
                     lbl.Text = My.Resources.Stampa_allegati
             End Select
 
@@ -639,8 +639,8 @@ Partial Public Class FrmStampaAutomatica
         pg.Value = pg.Maximum
         Cursor = Cursors.Default
         ' The open prompt is shown only for the kinds that asked for a path.
-        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.Auto_Condominio _
-        AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.Archiviocss Then
+        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE _
+        AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
             If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                 Process.Start(nomeFileoutput)
             End If

@@ -25,9 +25,9 @@ Partial Public Class FrmStampaAutomatica
         ' The template file depends on the project's decree. Any decree not listed uses the plain
         ' Generatori_PdC.DOC.
         Select Case p_prog.Decreto
-            Case clProgetto.eDECRETO.DGR1275    'EMILIA ROMAGNA - 2015
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA    'EMILIA ROMAGNA - 2015
                 str_Template = IO.Path.Combine(Programma.Folder_Templates, "Generatori_PdC_RL.DOC")
-            Case clProgetto.eDECRETO.DGR20       'EMILIA ROMAGNA 2021
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA       'EMILIA ROMAGNA 2021
                 str_Template = IO.Path.Combine(Programma.Folder_Templates, "Generatori_PdC_ER.DOC")
             Case Else
                 str_Template = Path.Combine(Programma.Folder_Templates, "Generatori_PdC.DOC")
@@ -49,9 +49,9 @@ Partial Public Class FrmStampaAutomatica
         ' The generic generator fields are filled first, from the same start position, and the
         ' heat-pump fields after. True selects Riscaldamento and False selects ACS.
         If boolRISC Then
-            SostituisciCampi_Generatore_Generico_2014(cur, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, risultati_2013, gen, gen_CALCOLO_2013)
+            SostituisciCampi_Generatore_Generico_2014(cur, clDati.E_SINGOLO_SERVIZIO.H, risultati_2013, gen, gen_CALCOLO_2013)
         Else
-            SostituisciCampi_Generatore_Generico_2014(cur, clDati.E_SINGOLO_SERVIZIO.ACS, risultati_2013, gen, gen_CALCOLO_2013)
+            SostituisciCampi_Generatore_Generico_2014(cur, clDati.E_SINGOLO_SERVIZIO.W, risultati_2013, gen, gen_CALCOLO_2013)
         End If
 
         '
@@ -146,7 +146,7 @@ Partial Public Class FrmStampaAutomatica
                         Dim riga As Integer = 3
                         Dim Num_Righe_Da_Aggiungere As Integer = gen.TFredda.Count
                         If Num_Righe_Da_Aggiungere > 1 Then
-                            tb.Rows.Add(TableAddPosition.BelowInputPosition, Num_Righe_Da_Aggiungere - 1)
+                            tb.Rows.Add(TableAddPosition.After, Num_Righe_Da_Aggiungere - 1)
                         End If
 
                         ' With no cold-side temperatures, no rows are added and the template row
@@ -233,7 +233,7 @@ Partial Public Class FrmStampaAutomatica
                         Dim riga As Integer = 3
                         Dim Num_Righe_Da_Aggiungere As Integer = gen.TFredda.Count
                         If Num_Righe_Da_Aggiungere > 1 Then
-                            tb.Rows.Add(TableAddPosition.BelowInputPosition, Num_Righe_Da_Aggiungere - 1)
+                            tb.Rows.Add(TableAddPosition.After, Num_Righe_Da_Aggiungere - 1)
                         End If
 
                         If Num_Righe_Da_Aggiungere > 0 Then
@@ -341,9 +341,9 @@ Partial Public Class FrmStampaAutomatica
         ' Template choice follows the same decree rule as the heat-pump section, here for the
         ' Prospetto31 files.
         Select Case p_prog.Decreto
-            Case clProgetto.eDECRETO.DGR1275    'EMILIA ROMAGNA - 2015
+            Case clProgetto.eDECRETO.Legge90_LOMBARDIA    'EMILIA ROMAGNA - 2015
                 str_Template = IO.Path.Combine(Programma.Folder_Templates, "Generatori_Prospetto31_RL.DOC")
-            Case clProgetto.eDECRETO.DGR20       'EMILIA ROMAGNA 2021
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA       'EMILIA ROMAGNA 2021
                 str_Template = IO.Path.Combine(Programma.Folder_Templates, "Generatori_Prospetto31_ER.DOC")
             Case Else
                 str_Template = Path.Combine(Programma.Folder_Templates, "Generatori_Prospetto31.DOC")
@@ -391,20 +391,20 @@ Partial Public Class FrmStampaAutomatica
                         ' GUID_CT_2013, using the H, W or C system list that matches the service.
                         ' For any other service, tipologia keeps the enum's default value.
                         Select Case singoloServizio
-                            Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
+                            Case clDati.E_SINGOLO_SERVIZIO.H
                                 tipologia = p_ed.SistemiImpiantistici_H.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-                            Case clDati.E_SINGOLO_SERVIZIO.ACS
+                            Case clDati.E_SINGOLO_SERVIZIO.W
                                 tipologia = p_ed.SistemiImpiantistici_W.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-                            Case clDati.E_SINGOLO_SERVIZIO.Climatizzazione
+                            Case clDati.E_SINGOLO_SERVIZIO.C
                                 tipologia = p_ed.SistemiImpiantistici_C.Find(p_ed.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
                         End Select
                         ' Wet prints "Acqua", Dry prints "Aria", and Nessuno prints "-".
                         Select Case tipologia
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Wet
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                 tfe.Current.Text = "Acqua"
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Dry
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                 tfe.Current.Text = "Aria"
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Nessuno
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                 tfe.Current.Text = "-"
                         End Select
 

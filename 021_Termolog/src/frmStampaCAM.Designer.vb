@@ -421,7 +421,7 @@ Partial Class frmStampaCAM
         Me.txtAnagCAM.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtAnagCAM, "txtAnagCAM")
         Me.txtAnagCAM.Name = "txtAnagCAM"
-        Me.txtAnagCAM.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtAnagCAM.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtAnagCAM.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtAnagCAM.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtAnagCAM.ValoreMaxValidazione = 0R
@@ -432,7 +432,7 @@ Partial Class frmStampaCAM
         Me.txtTecAcusticaAmb.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTecAcusticaAmb, "txtTecAcusticaAmb")
         Me.txtTecAcusticaAmb.Name = "txtTecAcusticaAmb"
-        Me.txtTecAcusticaAmb.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtTecAcusticaAmb.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtTecAcusticaAmb.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtTecAcusticaAmb.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtTecAcusticaAmb.ValoreMaxValidazione = 0R
@@ -443,7 +443,7 @@ Partial Class frmStampaCAM
         Me.txtProgAcustico.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtProgAcustico, "txtProgAcustico")
         Me.txtProgAcustico.Name = "txtProgAcustico"
-        Me.txtProgAcustico.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtProgAcustico.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtProgAcustico.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtProgAcustico.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtProgAcustico.ValoreMaxValidazione = 0R
@@ -454,7 +454,7 @@ Partial Class frmStampaCAM
         Me.txtTecnicoAPE.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtTecnicoAPE, "txtTecnicoAPE")
         Me.txtTecnicoAPE.Name = "txtTecnicoAPE"
-        Me.txtTecnicoAPE.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtTecnicoAPE.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtTecnicoAPE.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtTecnicoAPE.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtTecnicoAPE.ValoreMaxValidazione = 0R
@@ -465,7 +465,7 @@ Partial Class frmStampaCAM
         Me.txtProgIllum.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtProgIllum, "txtProgIllum")
         Me.txtProgIllum.Name = "txtProgIllum"
-        Me.txtProgIllum.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtProgIllum.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtProgIllum.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtProgIllum.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtProgIllum.ValoreMaxValidazione = 0R
@@ -476,7 +476,7 @@ Partial Class frmStampaCAM
         Me.txtProgSistRicAria.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtProgSistRicAria, "txtProgSistRicAria")
         Me.txtProgSistRicAria.Name = "txtProgSistRicAria"
-        Me.txtProgSistRicAria.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtProgSistRicAria.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtProgSistRicAria.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtProgSistRicAria.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtProgSistRicAria.ValoreMaxValidazione = 0R
@@ -487,7 +487,7 @@ Partial Class frmStampaCAM
         Me.txtProgIsolamTer.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtProgIsolamTer, "txtProgIsolamTer")
         Me.txtProgIsolamTer.Name = "txtProgIsolamTer"
-        Me.txtProgIsolamTer.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtProgIsolamTer.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtProgIsolamTer.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtProgIsolamTer.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtProgIsolamTer.ValoreMaxValidazione = 0R
@@ -498,7 +498,7 @@ Partial Class frmStampaCAM
         Me.txtProgImpTer.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtProgImpTer, "txtProgImpTer")
         Me.txtProgImpTer.Name = "txtProgImpTer"
-        Me.txtProgImpTer.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtProgImpTer.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtProgImpTer.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtProgImpTer.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtProgImpTer.ValoreMaxValidazione = 0R
@@ -509,7 +509,7 @@ Partial Class frmStampaCAM
         Me.txtCommittente.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCommittente, "txtCommittente")
         Me.txtCommittente.Name = "txtCommittente"
-        Me.txtCommittente.StileNumerico = RensaTra.Controlli.StileTestoNumerico.[Default]
+        Me.txtCommittente.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtCommittente.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtCommittente.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Libero
         Me.txtCommittente.ValoreMaxValidazione = 0R

@@ -345,7 +345,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDescrizioneContesto.Name = "txtDescrizioneContesto"
         Me.txtDescrizioneContesto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDescrizioneContesto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDescrizioneContesto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDescrizioneContesto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDescrizioneContesto.ValoreMaxValidazione = 0R
         Me.txtDescrizioneContesto.ValoreMinValidazione = 0R
         '
@@ -381,7 +381,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDescrizioneDiagnosi.Name = "txtDescrizioneDiagnosi"
         Me.txtDescrizioneDiagnosi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDescrizioneDiagnosi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDescrizioneDiagnosi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDescrizioneDiagnosi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDescrizioneDiagnosi.ValoreMaxValidazione = 0R
         Me.txtDescrizioneDiagnosi.ValoreMinValidazione = 0R
         '
@@ -392,7 +392,7 @@ Partial Class frmStampaDiagnosi
         Me.txtRedattore.Name = "txtRedattore"
         Me.txtRedattore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtRedattore.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtRedattore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtRedattore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtRedattore.ValoreMaxValidazione = 0R
         Me.txtRedattore.ValoreMinValidazione = 0R
         '
@@ -403,7 +403,7 @@ Partial Class frmStampaDiagnosi
         Me.txtCommittente.Name = "txtCommittente"
         Me.txtCommittente.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtCommittente.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtCommittente.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtCommittente.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtCommittente.ValoreMaxValidazione = 0R
         Me.txtCommittente.ValoreMinValidazione = 0R
         '
@@ -480,7 +480,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDidascaliaLocalizzazione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDidascaliaLocalizzazione.Tag = "0"
         Me.txtDidascaliaLocalizzazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDidascaliaLocalizzazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDidascaliaLocalizzazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDidascaliaLocalizzazione.ValoreMaxValidazione = 0R
         Me.txtDidascaliaLocalizzazione.ValoreMinValidazione = 0R
         '
@@ -526,7 +526,7 @@ Partial Class frmStampaDiagnosi
         Me.txtLocalizzazioneContestoUrb.Name = "txtLocalizzazioneContestoUrb"
         Me.txtLocalizzazioneContestoUrb.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtLocalizzazioneContestoUrb.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtLocalizzazioneContestoUrb.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtLocalizzazioneContestoUrb.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtLocalizzazioneContestoUrb.ValoreMaxValidazione = 0R
         Me.txtLocalizzazioneContestoUrb.ValoreMinValidazione = 0R
         '
@@ -631,7 +631,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDidascaliaRilievoEdificio.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDidascaliaRilievoEdificio.Tag = "1"
         Me.txtDidascaliaRilievoEdificio.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDidascaliaRilievoEdificio.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDidascaliaRilievoEdificio.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDidascaliaRilievoEdificio.ValoreMaxValidazione = 0R
         Me.txtDidascaliaRilievoEdificio.ValoreMinValidazione = 0R
         '
@@ -647,7 +647,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDescrizioneInvolucro.Name = "txtDescrizioneInvolucro"
         Me.txtDescrizioneInvolucro.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDescrizioneInvolucro.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDescrizioneInvolucro.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDescrizioneInvolucro.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDescrizioneInvolucro.ValoreMaxValidazione = 0R
         Me.txtDescrizioneInvolucro.ValoreMinValidazione = 0R
         '
@@ -714,7 +714,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDidascaliaRilievoImpianto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDidascaliaRilievoImpianto.Tag = "2"
         Me.txtDidascaliaRilievoImpianto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDidascaliaRilievoImpianto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDidascaliaRilievoImpianto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDidascaliaRilievoImpianto.ValoreMaxValidazione = 0R
         Me.txtDidascaliaRilievoImpianto.ValoreMinValidazione = 0R
         '
@@ -761,7 +761,7 @@ Partial Class frmStampaDiagnosi
         Me.txtDescrizioneImpianto.Name = "txtDescrizioneImpianto"
         Me.txtDescrizioneImpianto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Testuale
         Me.txtDescrizioneImpianto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
-        Me.txtDescrizioneImpianto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Multilinea_illimitato
+        Me.txtDescrizioneImpianto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.TestoMultiriga
         Me.txtDescrizioneImpianto.ValoreMaxValidazione = 0R
         Me.txtDescrizioneImpianto.ValoreMinValidazione = 0R
         '

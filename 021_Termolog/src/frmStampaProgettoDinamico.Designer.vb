@@ -279,7 +279,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtDescrizioneContesto, "txtDescrizioneContesto")
         Me.txtDescrizioneContesto.Name = "txtDescrizioneContesto"
         Me.txtDescrizioneContesto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtDescrizioneContesto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDescrizioneContesto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDescrizioneContesto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDescrizioneContesto.ValoreMaxValidazione = 0.0R
         Me.txtDescrizioneContesto.ValoreMinValidazione = 0.0R
@@ -315,7 +315,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtDescrizioneDiagnosi, "txtDescrizioneDiagnosi")
         Me.txtDescrizioneDiagnosi.Name = "txtDescrizioneDiagnosi"
         Me.txtDescrizioneDiagnosi.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtDescrizioneDiagnosi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDescrizioneDiagnosi.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDescrizioneDiagnosi.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDescrizioneDiagnosi.ValoreMaxValidazione = 0.0R
         Me.txtDescrizioneDiagnosi.ValoreMinValidazione = 0.0R
@@ -326,7 +326,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtRedattore, "txtRedattore")
         Me.txtRedattore.Name = "txtRedattore"
         Me.txtRedattore.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtRedattore.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtRedattore.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtRedattore.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtRedattore.ValoreMaxValidazione = 0.0R
         Me.txtRedattore.ValoreMinValidazione = 0.0R
@@ -337,7 +337,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtCommittente, "txtCommittente")
         Me.txtCommittente.Name = "txtCommittente"
         Me.txtCommittente.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtCommittente.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtCommittente.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtCommittente.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtCommittente.ValoreMaxValidazione = 0.0R
         Me.txtCommittente.ValoreMinValidazione = 0.0R
@@ -405,7 +405,7 @@ Partial Class frmStampaProgettoDinamico
         Me.txtDidascaliaLocalizzazione.Name = "txtDidascaliaLocalizzazione"
         Me.txtDidascaliaLocalizzazione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
         Me.txtDidascaliaLocalizzazione.Tag = "0"
-        Me.txtDidascaliaLocalizzazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDidascaliaLocalizzazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDidascaliaLocalizzazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDidascaliaLocalizzazione.ValoreMaxValidazione = 0.0R
         Me.txtDidascaliaLocalizzazione.ValoreMinValidazione = 0.0R
@@ -451,7 +451,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtLocalizzazioneContestoUrb, "txtLocalizzazioneContestoUrb")
         Me.txtLocalizzazioneContestoUrb.Name = "txtLocalizzazioneContestoUrb"
         Me.txtLocalizzazioneContestoUrb.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtLocalizzazioneContestoUrb.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtLocalizzazioneContestoUrb.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtLocalizzazioneContestoUrb.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtLocalizzazioneContestoUrb.ValoreMaxValidazione = 0.0R
         Me.txtLocalizzazioneContestoUrb.ValoreMinValidazione = 0.0R
@@ -547,7 +547,7 @@ Partial Class frmStampaProgettoDinamico
         Me.txtDidascaliaRilievoEdificio.Name = "txtDidascaliaRilievoEdificio"
         Me.txtDidascaliaRilievoEdificio.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
         Me.txtDidascaliaRilievoEdificio.Tag = "1"
-        Me.txtDidascaliaRilievoEdificio.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDidascaliaRilievoEdificio.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDidascaliaRilievoEdificio.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDidascaliaRilievoEdificio.ValoreMaxValidazione = 0.0R
         Me.txtDidascaliaRilievoEdificio.ValoreMinValidazione = 0.0R
@@ -563,7 +563,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtDescrizioneInvolucro, "txtDescrizioneInvolucro")
         Me.txtDescrizioneInvolucro.Name = "txtDescrizioneInvolucro"
         Me.txtDescrizioneInvolucro.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtDescrizioneInvolucro.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDescrizioneInvolucro.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDescrizioneInvolucro.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDescrizioneInvolucro.ValoreMaxValidazione = 0.0R
         Me.txtDescrizioneInvolucro.ValoreMinValidazione = 0.0R
@@ -621,7 +621,7 @@ Partial Class frmStampaProgettoDinamico
         Me.txtDidascaliaRilievoImpianto.Name = "txtDidascaliaRilievoImpianto"
         Me.txtDidascaliaRilievoImpianto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
         Me.txtDidascaliaRilievoImpianto.Tag = "2"
-        Me.txtDidascaliaRilievoImpianto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDidascaliaRilievoImpianto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDidascaliaRilievoImpianto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDidascaliaRilievoImpianto.ValoreMaxValidazione = 0.0R
         Me.txtDidascaliaRilievoImpianto.ValoreMinValidazione = 0.0R
@@ -668,7 +668,7 @@ Partial Class frmStampaProgettoDinamico
         resources.ApplyResources(Me.txtDescrizioneImpianto, "txtDescrizioneImpianto")
         Me.txtDescrizioneImpianto.Name = "txtDescrizioneImpianto"
         Me.txtDescrizioneImpianto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.None
-        Me.txtDescrizioneImpianto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.None
+        Me.txtDescrizioneImpianto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.txtDescrizioneImpianto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Normale
         Me.txtDescrizioneImpianto.ValoreMaxValidazione = 0.0R
         Me.txtDescrizioneImpianto.ValoreMinValidazione = 0.0R

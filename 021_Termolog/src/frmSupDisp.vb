@@ -62,7 +62,7 @@ Public Class frmSupDisp
 
         If IsNothing(ZoneRiscaldate) Then
             ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(Archivi.ClGlobal.prog, Archivi.ClGlobal.folderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_ZONE_RISCALDATE, Archivi.ClGlobal.edificio, String.Empty, True, True, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Archivi.ClGlobal.edificio, String.Empty, True, True, False)
         End If
 
         ' Units follow the order of edificio.UnitàImmobiliari. A unit without zones or rooms is
@@ -105,11 +105,11 @@ Public Class frmSupDisp
         If IsNothing(Struttura) Then Return False
 
         Select Case Struttura.Tipo
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Verticale,
-                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Orizzontale,
-                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente,
-                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VerticaleControTerra,
-                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VespaioNoSottostrutture
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA,
+                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA,
+                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA,
+                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO,
+                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                 Dim num_znr As Integer = Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZoneNon
                 ' gb_ZoneNon is read 1-based. The first zone whose name equals the element's Verso
@@ -129,16 +129,16 @@ Public Class frmSupDisp
                 Select Case Archivi.ClGlobal.VERSO_DaStringaAEnum(disp.Verso)
                     Case Archivi.ClGlobal.E_VERSO.Esterno,
                          Archivi.ClGlobal.E_VERSO.Terreno,
-                         Archivi.ClGlobal.E_VERSO.ZonaNonRiscaldata
+                         Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         Return True
                     Case Else
                         Return False
                 End Select
 
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VespaioControTerra,
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE,
                  Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Interpiano,
                  Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Parete,
-                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Solaio
+                 Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 Return False
         End Select
 
@@ -419,7 +419,7 @@ Public Class frmSupDisp
 
         GridControlRisultati.Item(nRiga, E_COLONNA.CODICE).Text = UI.Nome
         GridControlRisultati.Item(nRiga, E_COLONNA.Tipo).Text = UI(Archivi.ClGlobal.E_VERSO.Esterno).ToString("N2")
-        GridControlRisultati.Item(nRiga, E_COLONNA.Verso).Text = UI(Archivi.ClGlobal.E_VERSO.ZonaNonRiscaldata).ToString("N2")
+        GridControlRisultati.Item(nRiga, E_COLONNA.Verso).Text = UI(Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToString("N2")
         GridControlRisultati.Item(nRiga, E_COLONNA.Orientamento).Text = UI(Archivi.ClGlobal.E_VERSO.Terreno).ToString("N2")
         GridControlRisultati.Item(nRiga, E_COLONNA.Area).Text = UI.AreaTotale.ToString("N2")
 
@@ -439,7 +439,7 @@ Public Class frmSupDisp
         GridControlRisultati.CoveredRanges.Add(GridRangeInfo.Cells(nRiga, 7, nRiga, 8))
         GridControlRisultati.Item(nRiga, E_COLONNA.CODICE).Text = My.Resources.Resources.intero_edificio
         GridControlRisultati.Item(nRiga, E_COLONNA.Tipo).Text = SupDisp(Archivi.ClGlobal.E_VERSO.Esterno).ToString("N2")
-        GridControlRisultati.Item(nRiga, E_COLONNA.Verso).Text = SupDisp(Archivi.ClGlobal.E_VERSO.ZonaNonRiscaldata).ToString("N2")
+        GridControlRisultati.Item(nRiga, E_COLONNA.Verso).Text = SupDisp(Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToString("N2")
         GridControlRisultati.Item(nRiga, E_COLONNA.Orientamento).Text = SupDisp(Archivi.ClGlobal.E_VERSO.Terreno).ToString("N2")
         GridControlRisultati.Item(nRiga, E_COLONNA.Area).Text = SupDisp.AreaTotale.ToString("N2")
 
@@ -552,7 +552,7 @@ Public Class frmSupDisp
 
         For i As Int16 = 0 To SupDisp.UI.Count - 1
             Dim ui As CalcoloSupDisp.SupUI = SupDisp.UI(i)
-            valore = ui(Archivi.ClGlobal.E_VERSO.ZonaNonRiscaldata)
+            valore = ui(Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE)
             If min > valore Then
                 min = valore
                 indexmiminimo = rigaInizio + i
@@ -636,7 +636,7 @@ Public Class frmSupDisp
         For Each ui As CalcoloSupDisp.SupUI In SupDisp.UI
             categorie.Add(ui.Nome)
             valori.Item($"{My.Resources.Resources.verso} {My.Resources.Resources.esterno}").Add(ui(Archivi.ClGlobal.E_VERSO.Esterno))
-            valori.Item($"{My.Resources.Resources.verso} ZNR").Add(ui(Archivi.ClGlobal.E_VERSO.ZonaNonRiscaldata))
+            valori.Item($"{My.Resources.Resources.verso} ZNR").Add(ui(Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE))
             valori.Item($"{My.Resources.Resources.verso} {My.Resources.Resources.terreno}").Add(ui(Archivi.ClGlobal.E_VERSO.Terreno))
         Next
 
@@ -679,7 +679,7 @@ Public Class frmSupDisp
         Using dialogPrint As New PrintPreviewDialogSelectPrinter
             dialogPrint.Document = d
             dialogPrint.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Orizzontale
-            dialogPrint.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Normali
+            dialogPrint.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Normale
             dialogPrint.ShowDialog()
         End Using
 

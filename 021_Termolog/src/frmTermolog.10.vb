@@ -664,10 +664,10 @@ Partial Public Class frmTermolog
         If avviaModulo Then
             If boolCerx Then
 
-                Moduli.ModuloAvvia(Moduli.Modulo.Certificazione, nomeProgettoDaSalvare, False)
+                Moduli.ModuloAvvia(Moduli.Modulo.Certificatore, nomeProgettoDaSalvare, False)
 
             Else
-                Moduli.ModuloAvvia(Moduli.Modulo.progettoINV, nomeProgettoDaSalvare, False)
+                Moduli.ModuloAvvia(Moduli.Modulo.Progettista, nomeProgettoDaSalvare, False)
 
             End If
         End If

@@ -464,10 +464,10 @@ Partial Public Class frmTermolog
         If avviaModulo Then
             If sorgenteCer Then
                 ' apri relazione
-                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Relazione, nomeProgettoDaSalvare, False)
+                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Progettista, nomeProgettoDaSalvare, False)
             Else
                 ' apri pdc normale
-                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Relazione_PdC, nomeProgettoDaSalvare, False)
+                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Pdc, nomeProgettoDaSalvare, False)
             End If
         End If
 

@@ -81,9 +81,9 @@ Partial Public Class frmTermolog
             btnRelazione_RAFF_Centralizzato.Checked = pEdificio.CENTRALIZZATO_Raffrescamento
         End If
 
-        ConfiguraPulsantePassaggio_SI_NO_Impianto_V_L_T(E_SINGOLO_SERVIZIO.E_VENTILAZIONE)
-        ConfiguraPulsantePassaggio_SI_NO_Impianto_V_L_T(E_SINGOLO_SERVIZIO.E_ILLUMINAZIONE)
-        ConfiguraPulsantePassaggio_SI_NO_Impianto_V_L_T(E_SINGOLO_SERVIZIO.E_TRASPORTO)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto_V_L_T(E_SINGOLO_SERVIZIO.V)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto_V_L_T(E_SINGOLO_SERVIZIO.L)
+        ConfiguraPulsantePassaggio_SI_NO_Impianto_V_L_T(E_SINGOLO_SERVIZIO.T)
 
         ConfiguraPulsantePassaggio_SI_NO_Sistemi_BACS()
 
@@ -134,13 +134,13 @@ Partial Public Class frmTermolog
         Dim bOpposite As DevComponents.DotNetBar.CheckBoxItem = Nothing
 
         Select Case SingoloServizio
-            Case E_SINGOLO_SERVIZIO.E_VENTILAZIONE
+            Case E_SINGOLO_SERVIZIO.V
                 valore = progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013
                 bActive = btnRelazione_VENT_NOimpianto : bOpposite = btnRelazione_VENT_SIimpianto
-            Case E_SINGOLO_SERVIZIO.E_ILLUMINAZIONE
+            Case E_SINGOLO_SERVIZIO.L
                 valore = progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013
                 bActive = btnRelazione_ILL_NOimpianto : bOpposite = btnRelazione_ILL_SIimpianto
-            Case E_SINGOLO_SERVIZIO.E_TRASPORTO
+            Case E_SINGOLO_SERVIZIO.T
                 valore = progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013
                 bActive = btnRelazione_TRA_NOimpianto : bOpposite = btnRelazione_TRA_SIimpianto
         End Select

@@ -292,21 +292,21 @@ Partial Public Class frmTermolog
             If My.Application.CommandLineArgs.Count >= 4 Then
                 Dim statis As Strumenti.Statistica.E_STATISTICA
                 If My.Application.CommandLineArgs(3).ToLower = "logdiagnosi" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_LogicalDiagnosi
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_DIAGNOSI
                 ElseIf My.Application.CommandLineArgs(3).ToLower = "logdiagnosidinamica" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_LogicalDiagnosiDinamica
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_DIAGNOSI_DINAMICA
                 ElseIf My.Application.CommandLineArgs(3).ToLower = "logestivo" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_LogicalEstivo
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_ESTIVO
                 ElseIf My.Application.CommandLineArgs(3).ToLower = "certifica" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.CERTIFICA
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_CERTIFICATORE
                 ElseIf My.Application.CommandLineArgs(3).ToLower = "bonf" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_logicalBonusFiscali
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_BONUS_FISCALI
                 ElseIf My.Application.CommandLineArgs(3).ToLower = "pomp" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_Pompa
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_PROGETTOPDC
                 ElseIf My.Application.CommandLineArgs(3).ToLower = "superbonus" Then
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_SuperBonus
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_SUPERBONUS
                 Else
-                    statis = Strumenti.Statistica.E_STATISTICA.RELAZIONE_LogicalInvernale
+                    statis = Strumenti.Statistica.E_STATISTICA.TERMOLOG_PROGETTISTA
                 End If
                 Statistica.generaStatisticheAsync(statis, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString)
             End If
@@ -328,18 +328,18 @@ Partial Public Class frmTermolog
         If Not Programma.IsProva Then
             If Programma.VersioneDEMO Then
                 If progettoCorrente.SoloBonusFiscali = True Then
-                    Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.BONUS_FISCALI, Me, "")
+                    Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.PRATICHE_ENEA, Me, "")
                 Else
                     If progettoCorrente.SoloCERTIFICAZIONE = True Then
-                        Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.CERTIFICATORE, Me, "")
+                        Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.APE, Me, "")
                     Else
                         If progettoCorrente.SuperBonusProgettista Then
-                            Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.SUPERBONUS, Me, "")
+                            Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.APE_L10_PRATICHE_PDC, Me, "")
                         Else
                             If progettoCorrente.SoloProgettoPDC = True Then
                                 Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.PDC, Me, "")
                             Else
-                                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.PROFESSIONAL, Me, "")
+                                Programma.MessaggioModuloDEMO(Abilitazione.E_BUNDLE.APE_L10, Me, "")
                             End If
                         End If
                     End If

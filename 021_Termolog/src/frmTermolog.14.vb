@@ -121,25 +121,25 @@ Partial Public Class frmTermolog
             For i As Integer = 1 To 7
                 Select Case i
                     Case 1
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.PARETI
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                         greo = progettoCorrente.IstanzaProprieta.ContaPareti(True)
                     Case 2
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.PAVIMENTI
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                         greo = progettoCorrente.IstanzaProprieta.ContaPavimenti(True)
                     Case 3
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.SOFFITTI
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                         greo = progettoCorrente.IstanzaProprieta.ContaSoffitti(True)
                     Case 4
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.COPERTURE
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
                         greo = progettoCorrente.IstanzaProprieta.ContaCoperture(True)
                     Case 5
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.PORTE
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         greo = progettoCorrente.IstanzaProprieta.Conta_Porte(True)
                     Case 6
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.ELTRASP
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                         greo = progettoCorrente.IstanzaProprieta.ContaPareti(True)
                     Case 7
-                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.CASSONETTI
+                        tipoOpa = clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
                         greo = progettoCorrente.IstanzaProprieta.Conta_Cassonetti(True)
                 End Select
 
@@ -151,7 +151,7 @@ Partial Public Class frmTermolog
                 For j As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
                     With progettoCorrente.IstanzaProprieta.gb_Strutture(j)
                         'vero solo per struttura opaca NON trasparente
-                        If .Tipo = E_TIPO_STRUTTURA.SINGOLA_OPACA Or .Tipo = E_TIPO_STRUTTURA.SOTTERRAGLIO_NON_ADIACENTE Then
+                        If .Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA Or .Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
                             If .TipoOpaca <> tipoOpa Then
                                 '21 novembre 2014: questa condizione che esclude tutte le strutture non di tipo "tipoOpa" 
                                 'è errata in quanto nella sottosezione "tutte le strutture" di ciascuna tipologia
@@ -328,7 +328,7 @@ Partial Public Class frmTermolog
             b = True
             For i As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
                 With progettoCorrente.IstanzaProprieta.gb_Strutture(i)
-                    If .Tipo = E_TIPO_STRUTTURA.PAVIMENTO_SU_TERRA Then
+                    If .Tipo = E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
                         If butParent Is Nothing Then
                             butParent = New ButtonItem 'pavimenti su terreno
                             butParent.Name = "mnuPAV"
@@ -423,19 +423,19 @@ Partial Public Class frmTermolog
 
                 Select Case idStrutt
                     Case -1
-                        tipoOpa = E_TIPO_OPACA.PARETI
+                        tipoOpa = E_TIPO_OPACA.E_PARETE
                     Case -2
-                        tipoOpa = E_TIPO_OPACA.PAVIMENTI
+                        tipoOpa = E_TIPO_OPACA.E_PAVIMENTO
                     Case -3
-                        tipoOpa = E_TIPO_OPACA.SOFFITTI
+                        tipoOpa = E_TIPO_OPACA.E_SOFFITTO
                     Case -4
-                        tipoOpa = E_TIPO_OPACA.COPERTURE
+                        tipoOpa = E_TIPO_OPACA.E_COPERTURA
                     Case -5
-                        tipoOpa = E_TIPO_OPACA.PORTE
+                        tipoOpa = E_TIPO_OPACA.E_PORTE
                     Case -6
-                        tipoOpa = E_TIPO_OPACA.ELTRASP
+                        tipoOpa = E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                     Case -7
-                        tipoOpa = E_TIPO_OPACA.CASSONETTI
+                        tipoOpa = E_TIPO_OPACA.E_CASSONETTO
                 End Select
                 fileSTAMPATO = clStampaStrutture.Stampa_Opaca_Tutte(tipoOpa)
             Else

@@ -160,7 +160,7 @@ Partial Public Class frmTermolog
         Me.Cursor = Cursors.WaitCursor
 
         help_NascondiPannelloADestra()
-        help_SpostaPulsante(RibbonBarZone_Last2, E_COSA_ESPONGO.ergonomia)
+        help_SpostaPulsante(RibbonBarZone_Last2, E_COSA_ESPONGO.SELF_SERVICE)
 
         RibbonBarZone_Tasti.Width = 1000
         RibbonBarZone_Tasti.RecalcLayout()
@@ -233,7 +233,7 @@ Partial Public Class frmTermolog
         SpegniPagine()
 
         help_NascondiPannelloADestra()
-        help_SpostaPulsante(RibbonBarStrutture_Last, frmFAQnew.E_COSA_ESPONGO.ergonomia)
+        help_SpostaPulsante(RibbonBarStrutture_Last, frmFAQnew.E_COSA_ESPONGO.SELF_SERVICE)
 
         RibbonControl1.Enabled = False
         Controlli_Istanzia_STRUTTURE()
@@ -303,7 +303,7 @@ Partial Public Class frmTermolog
         SpegniPagine()
 
         help_NascondiPannelloADestra()
-        help_SpostaPulsante(RibbonBarInvolucro_Last, frmFAQnew.E_COSA_ESPONGO.ergonomia)
+        help_SpostaPulsante(RibbonBarInvolucro_Last, frmFAQnew.E_COSA_ESPONGO.SELF_SERVICE)
 
 
         Controlli_Istanzia_ZONE()
@@ -608,7 +608,7 @@ Partial Public Class frmTermolog
         SpegniPagine()
         help_NascondiPannelloADestra()
 
-        help_SpostaPulsante(RibbonBarClimaInvernale_Last, frmFAQnew.E_COSA_ESPONGO.ergonomia)
+        help_SpostaPulsante(RibbonBarClimaInvernale_Last, frmFAQnew.E_COSA_ESPONGO.SELF_SERVICE)
 
 
         TabControlImpianti.ItemSize = New Size(70, 60)

@@ -49,7 +49,7 @@ Partial Public Class frmTermolog
 
         SpegniPagine()
         help_NascondiPannelloADestra()
-        help_SpostaPulsante(Me.RibbonBarCalcolo_Last, Strumenti.frmFAQnew.E_COSA_ESPONGO.RISULTATI_TOP)
+        help_SpostaPulsante(Me.RibbonBarCalcolo_Last, Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_calcolo)
         Controlli_Istanzia_RISULTATI(True)
 
 
@@ -306,7 +306,7 @@ Partial Public Class frmTermolog
         ' zone count and GUIDs) passes. Otherwise the upgrade message decides whether to go on.
         If Programma.VersioneDEMO OrElse Not (Abilitazione.AbilitatoMotoreDinamico(True)) Then
             If Not Programma.CheckFileFileEsempioDiagnosiDinamica(Programma.PathRelXCorrente, ClGlobal.prog.IstanzaProprieta.gb_numZone, ClGlobal.edificio.GUID, ClGlobal.edificio.UnitàImmobiliari(0).GUID, ClGlobal.prog.IstanzaProprieta.gb_Zone(1).GUIDZona) Then
-                If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX._MoltiTerminali, False) Then Exit Sub
+                If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.MotoreDinamico, False) Then Exit Sub
             End If
         End If
 
@@ -372,11 +372,11 @@ Partial Public Class frmTermolog
                 isDemoEseguita = False
                 If Not (isDemoEseguita) Then
                     If isBonusFiscali Then
-                        If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.BONUS_FISCALI) Then
+                        If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.PRATICHE_ENEA) Then
                             isDemoEseguita = Abilitazione.AbilitatoBonusFiscali(True)
                         End If
                     Else
-                        If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.PROGETTISTA_ARCHITECTURE) Then
+                        If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.APE_L10) Then
                             isDemoEseguita = Abilitazione.AbilitatoProgettista(True)
                         End If
                     End If
@@ -390,7 +390,7 @@ Partial Public Class frmTermolog
 
         SpegniPagine()
         help_NascondiPannelloADestra()
-        help_SpostaPulsante(Me.RibbonBarVerifiche_Last, Strumenti.frmFAQnew.E_COSA_ESPONGO.VERIFICHE_TOP)
+        help_SpostaPulsante(Me.RibbonBarVerifiche_Last, Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_verifiche)
 
         'CONTROLLI
         Call Controlli_Istanzia_VERIFICHE()

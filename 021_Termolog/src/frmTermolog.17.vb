@@ -121,7 +121,7 @@ Partial Public Class frmTermolog
         SpegniPagine() 'SOLO all'init
         help_NascondiPannelloADestra()
 
-        help_SpostaPulsante(RibbonBarStampa_Last, TERMOLOG.Strumenti.frmFAQnew.E_COSA_ESPONGO.cahStampa)
+        help_SpostaPulsante(RibbonBarStampa_Last, TERMOLOG.Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_stampa)
 
 
         RibbonControl1.SelectedRibbonTabItem = NewTABStampa '3.06

@@ -92,7 +92,7 @@ Partial Public Class frmTermolog
         ' through the arrow. A plain click carries the SCENARIO_OLD tag.
         btnConfronta_Nuovo.AutoExpandOnClick = False
         btnConfronta_Nuovo.ShowSubItems = True
-        btnConfronta_Nuovo.Tag = Archivi.Certificazione.Scenario.E_TIPO_REN.SCENARIO_OLD
+        btnConfronta_Nuovo.Tag = Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO
 
         ' Each REN sub-item is tagged with its matching E_TIPO_REN value. btnConfronta_Nuovo15459
         ' below gets no Tag.
@@ -112,10 +112,10 @@ Partial Public Class frmTermolog
         InitButton(btnConfronta_Nuovo15459, My.Resources.Scenario_convenienza_economica, Nothing, My.Resources.Crea_un_nuovo_scenario_precalc, eImagePosition.Top)
 
         InitButton(btnConfronta_Nuovo_Schedule, My.Resources.confronta_ren9, Nothing, My.Resources.Crea_un_nuovo_scenario_di_tipo9, eImagePosition.Top)
-        btnConfronta_Nuovo_Schedule.Tag = Archivi.Certificazione.Scenario.E_TIPO_REN.SCHEDULE
+        btnConfronta_Nuovo_Schedule.Tag = Archivi.Certificazione.Scenario.E_TIPO_REN.DINAMICO
 
         InitButton(btnConfronta_NuovoVariante, "Scenario per studio avanzato", Nothing, "Crea un nuovo file di progetto da utilizzare come scenario di intervento", eImagePosition.Top)
-        btnConfronta_NuovoVariante.Tag = Archivi.Certificazione.Scenario.E_TIPO_REN.VARIANTE
+        btnConfronta_NuovoVariante.Tag = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO
 
         InitButton(btnConfronta_Modifica, btnConfronta_Modifica.Text, Archivi.My.Resources.modifica_24, My.Resources.Modifica_lo_scenario_seleziona, eImagePosition.Top)
         InitButton(btnConfronta_Elimina, btnConfronta_Elimina.Text, Archivi.My.Resources.elimina_24, My.Resources.Elimina_lo_scenario_selezionat, eImagePosition.Top)
@@ -137,7 +137,7 @@ Partial Public Class frmTermolog
         InitButton(btnConfronta_Esportare_CEER, btnCalcolo_Esportare_CEER.Text, Archivi.My.Resources.xml_24, eImagePosition.Top)
 
         InitButton(btnConfronta_EsportaBonx, "Bonus fiscali", Moduli.ImmagineModulo(Moduli.Modulo.PROGETTISTA, True), "Crea un progetto per il modulo Bonus fiscali", eImagePosition.Top)
-        InitButton(btnConfronta_EsportaRelx, "Crea progetto", Moduli.ImmagineModulo(Moduli.Modulo.RELAZIONISTA, True), "Crea un file di progetto a partire dallo scenario selezionato", eImagePosition.Top)
+        InitButton(btnConfronta_EsportaRelx, "Crea progetto", Moduli.ImmagineModulo(Moduli.Modulo.Progettista, True), "Crea un file di progetto a partire dallo scenario selezionato", eImagePosition.Top)
 
         'Super Bonus
         btnConfronta_RisultatiSuperBonus = creaPulsante("Dettagli", "btnConfronta_RisultatiSuperBonus", Archivi.My.Resources.tabella_24, False, True, My.Resources.Strumenti_per_la_visualizzazio, RibbonBarConfronta_Calcolo, -1)

@@ -28,7 +28,7 @@ Partial Public Class frmTermolog
 			If Not enabled Then
 				' Accepting the offer re-checks the licence once, so a newly activated bundle can
 				' print without restarting the command.
-				If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.membership_full_access) Then
+				If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.APE) Then
 					enabled = Abilitazione.AbilitatoCertificatore(True)
 				End If
 
@@ -123,7 +123,7 @@ Partial Public Class frmTermolog
 			Exit Sub
 		End If
 
-		If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Stampa, False) Then
+		If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Certificatore, False) Then
 			Exit Sub
 		End If
 

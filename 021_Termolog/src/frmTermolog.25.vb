@@ -467,14 +467,14 @@ Partial Public Class frmTermolog
                                 ' If frmSACE_AQE does not return OK, nothing is printed.
                                 ' nomeFileOutput is still set, though, so the document is saved
                                 ' below as it stands.
-                                If progettoCorrente.Decreto = clProgetto.eDECRETO.Decreto2415 AndAlso nomeFileOutput.ToLower.Contains("aqe") Then
+                                If progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA AndAlso nomeFileOutput.ToLower.Contains("aqe") Then
                                     Dim FORM6 As New frmSACE_AQE(GUIDPerAPE, saltaSceltaTippologiaCed)
                                     Dim esitoInterno = FORM6.ShowDialog(Me)
                                     If (esitoInterno = DialogResult.OK) Then
                                         attestatoAPE.daIstanzaAPEHtmlARisultati(frmApeHtml_.istanzaAPE, datiGeneraliStampa, nomeFileOutput.ToLower.Contains("aqe"))
                                         attestatoAPE.Stampa_CERTIFICAZIONE_QUALIFICAZIONE_2013(GUIDPerAPE, nomeFileOutput.ToLower.Contains("aqe"))
                                     End If
-                                ElseIf progettoCorrente.Decreto = clProgetto.eDECRETO.Decreto349AGGMentale Then
+                                ElseIf progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_LOMBARDIA Then
 
                                     ' With no unit GUID stored yet, the last GUID from
                                     ' ClCENED_Plus_2_0 is used and kept for later prints.

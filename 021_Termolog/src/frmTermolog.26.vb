@@ -22,7 +22,7 @@ Partial Public Class frmTermolog
 
         ' Exits only when both the certification/pro check and the per-project results module
         ' check fail.
-        If Strumenti.Abilitazione.AbilitatoCerOPro(True) = False AndAlso Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.RisultatiPerProgetto) = False Then Exit Sub
+        If Strumenti.Abilitazione.AbilitatoCerOPro(True) = False AndAlso Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettista) = False Then Exit Sub
 
         Generale_controllaChiaveNelProgramma()
 
@@ -151,7 +151,7 @@ Partial Public Class frmTermolog
 
         End If
 
-        Dim cll As New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_CERTIFICATO, "STATODIFATTO", "STATODIFATTO", True)
+        Dim cll As New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, "STATODIFATTO", "STATODIFATTO", True)
         cll.GUID_SCENARIO_2013 = GUID_RendimentiConsip
         If Not IsNothing(lblTitolo) Then lblTitolo.Text = My.Resources.Calcolo_EDIFICIO_DI_RIFERIMENT
         cll.MostraStato = True
@@ -160,20 +160,20 @@ Partial Public Class frmTermolog
 
         Dim ist_involucro As clInvolucro_2017
         If modalitaLombardia Then
-            ist_involucro = CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_CERTIFICATO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            ist_involucro = CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
         Else
-            ist_involucro = CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_CERTIFICATO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            ist_involucro = CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
         End If
         ' A building without a ventilation system gets its effective envelope copied instead of
         ' computed. In either branch only the ventilated result is kept in ist_involucro; the
         ' effective call's return value is dropped.
         If Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-            CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_CERTIFICATO)
+            CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE)
         Else
             If modalitaLombardia Then
-                CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_CERTIFICATO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
             Else
-                CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_CERTIFICATO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
             End If
         End If
 
@@ -199,7 +199,7 @@ Partial Public Class frmTermolog
         End If
 
         ' Existing-state pass. No SkipControlli is set here, so this is where controls run.
-        cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
+        cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
         cll.GUID_SCENARIO_2013 = GUID_RendimentiConsip
         If Not IsNothing(lblTitolo) Then lblTitolo.Text = My.Resources.Calcolo_STATO_DI_FATTO
         cll.MostraStato = True
@@ -207,18 +207,18 @@ Partial Public Class frmTermolog
         cll.lblStato = lblStato
 
         If modalitaLombardia Then
-            ist_involucro = CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            ist_involucro = CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
         Else
-            ist_involucro = CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            ist_involucro = CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
         End If
 
         If Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-            CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO)
+            CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         Else
             If modalitaLombardia Then
-                CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
             Else
-                CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
             End If
         End If
 
@@ -245,7 +245,7 @@ Partial Public Class frmTermolog
             Strumenti.LogWriter.Contatore.Start()
         End If
 
-        cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_PROGETTO, "STATODIFATTO", "STATODIFATTO", True)
+        cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, "STATODIFATTO", "STATODIFATTO", True)
         cll.GUID_SCENARIO_2013 = GUID_RendimentiConsip
         If Not IsNothing(lblTitolo) Then lblTitolo.Text = My.Resources.Calcolo_EDIFICIO_DI_RIFERIMENT0
         cll.MostraStato = True
@@ -253,20 +253,20 @@ Partial Public Class frmTermolog
         cll.lblStato = lblStato
 
         If modalitaLombardia Then
-            ist_involucro = CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            ist_involucro = CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
         Else
-            ist_involucro = CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            ist_involucro = CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
         End If
         ' When the project is certification-only and not Superbonus, the effective envelope of the
         ' project reference building is neither computed nor copied.
         If Not Archivi.ClGlobal.prog.SoloCERTIFICAZIONE OrElse Archivi.ClGlobal.prog.SuperBonus Then
             If Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_PROGETTO)
+                CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO)
             Else
                 If modalitaLombardia Then
-                    CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                    CalcolaInvolucro_Lombardia(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
                 Else
-                    CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                    CalcolaInvolucro_Legge90(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
                 End If
             End If
         End If
@@ -293,7 +293,7 @@ Partial Public Class frmTermolog
                 Strumenti.LogWriter.Contatore.Start()
             End If
 
-            cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_DLGS199, "STATODIFATTO", "STATODIFATTO", True)
+            cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199, "STATODIFATTO", "STATODIFATTO", True)
             cll.GUID_SCENARIO_2013 = GUID_RendimentiConsip
             If Not IsNothing(lblTitolo) Then lblTitolo.Text = My.Resources.Calcolo_EDIFICIO_DI_RIFERIMENT0
             cll.MostraStato = True
@@ -320,7 +320,7 @@ Partial Public Class frmTermolog
                 Strumenti.LogWriter.Contatore.Start()
             End If
 
-            cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
+            cll = New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
             cll.GUID_SCENARIO_2013 = GUID_RendimentiConsip
             ' PushFileBIN here and PopFileBIN at the end of this block must stay paired. On Error
             ' Resume Next lets execution reach the pop even if a step in between fails.
@@ -331,15 +331,15 @@ Partial Public Class frmTermolog
             cll.lblStato = lblStato
             cll.StoCalcolandoConComuneTRENTO = True
 
-            Dim ist_involucro_TRENTO As clInvolucro = CalcolaInvolucro_Trento(Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_VENTILATO, progressBar, lblStato)
+            Dim ist_involucro_TRENTO As clInvolucro = CalcolaInvolucro_Trento(Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, progressBar, lblStato)
 
             If Not Archivi.ClGlobal.prog.SoloCERTIFICAZIONE OrElse Archivi.ClGlobal.prog.SuperBonus Then
                 If Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
                     ' The Trento copy uses the STATO_DI_FATTO kind with extra options that the
                     ' other passes do not pass.
-                    CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.STATO_DI_FATTO, Archivi.ClGlobal.E_QUANTO_CALCOLO.TUTTO, "", False, True, False, False, "", False)
+                    CopiaInvolucro_EffettivoRiferimento(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_QUANTO_CALCOLO.TUTTO, "", False, True, False, False, "", False)
                 Else
-                    CalcolaInvolucro_Trento(Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.INVOLUCRO_EFFETTIVO, progressBar, lblStato)
+                    CalcolaInvolucro_Trento(Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, progressBar, lblStato)
                 End If
             End If
 
@@ -415,8 +415,8 @@ Partial Public Class frmTermolog
             ' file stays as it was.
             If IO.File.Exists(fileRis) Then IO.File.Copy(fileRis, fileRis90, True)
 
-            fileRis = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_DLGS199)
-            fileRis90 = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "VERIFICHE", Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO_DI_RIFERIMENTO_DLGS199)
+            fileRis = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199)
+            fileRis90 = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "VERIFICHE", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199)
 
             If IO.File.Exists(fileRis) Then IO.File.Copy(fileRis, fileRis90, True)
         End If

@@ -29,8 +29,8 @@ Partial Public Class frmTermolog
         ' With centralised heating and a single unit, the building's winter file overwrites the
         ' unit's file. The copy runs from building to unit.
         If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento AndAlso ClGlobal.edificio.UnitàImmobiliari.Count = 1 Then
-            Dim FileNameA As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.ClimaInvernale, False)
-            Dim FileNameB As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.ClimaInvernale, False)
+            Dim FileNameA As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
+            Dim FileNameB As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             File.Copy(FileNameA, FileNameB, True)
 
         End If
@@ -38,18 +38,18 @@ Partial Public Class frmTermolog
         ' Without centralised heating and with a single unit, the copy runs the other way. The
         ' unit's summer and winter-plus-summer files overwrite the building's.
         If Not ClGlobal.edificio.CENTRALIZZATO_Riscaldamento AndAlso ClGlobal.edificio.UnitàImmobiliari.Count = 1 Then
-            Dim FileNameA As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.ClimaEstivo, False)
-            Dim FileNameB As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.ClimaEstivo, False)
+            Dim FileNameA As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
+            Dim FileNameB As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             File.Copy(FileNameB, FileNameA, True)
-            FileNameA = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.InvernoEstate, False)
-            FileNameB = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.InvernoEstate, False)
+            FileNameA = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
+            FileNameB = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             File.Copy(FileNameB, FileNameA, True)
         End If
 
 
         ' The whole-building result uses the building GUID in the same file-name scheme as the
         ' copies above. Its XML is cleared before the units are summed into it.
-        root = New Archivi.clCertificazione_OUTPUT(My.Resources.Resources.Intero_edificio, ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.ClimaInvernale, False)
+        root = New Archivi.clCertificazione_OUTPUT(My.Resources.Resources.Intero_edificio, ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         root.CancellaXML()
 
         For Each UiI In ClGlobal.edificio.UnitàImmobiliari
@@ -65,7 +65,7 @@ Partial Public Class frmTermolog
                 Certificazione_Legge90_TRENTO_Ponderata_S_H_C_UnitaImmobiliari += UiI.Dati_Aggiuntivi.BlowerDoor_N50 * UiI.VolumeLordo_H_2013
             End If
 
-            UiI.out_Certificazione_2013 = New Archivi.clCertificazione_OUTPUT(UiI.Nome, ClGlobal.folderTemp, UiI.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.ClimaInvernale, False)
+            UiI.out_Certificazione_2013 = New Archivi.clCertificazione_OUTPUT(UiI.Nome, ClGlobal.folderTemp, UiI.GUID, False, False, scenario, False, _GUID_SCENARIO_, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             ' Each unit's stored results must be loaded before its certificate is built and before
             ' its values are added.
             UiI.out_Certificazione_2013.CaricaDaXML()
@@ -462,7 +462,7 @@ Partial Public Class frmTermolog
         End With
 
         ' Heating plants are read from the winter-climate plant details of the same scenario.
-        dettagli = New clSalvataggio_DettagliImpianto_2013(ClGlobal.E_COSA_CALCOLO.ClimaInvernale, scenario, False, _GUID_SCENARIO_, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, False)
+        dettagli = New clSalvataggio_DettagliImpianto_2013(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, scenario, False, _GUID_SCENARIO_, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, False)
         dettagli.CaricaDaXML()
         For i = 0 To dettagli.CentraliTermiche.Count - 1
             ' Only plants in the "STATODIFATTO" state are collected.

@@ -25,7 +25,7 @@ Partial Public Class frmTermolog
 
         If Programma.VersioneDEMO Then
             If progettoCorrente.SoloCERTIFICAZIONE Then
-                AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.CERTIFICAZIONE, True)
+                AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Certificatore, True)
             Else
                 AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.DIAGNOSI, True)
             End If
@@ -216,12 +216,12 @@ Partial Public Class frmTermolog
         verificheCompleteTipologia = Abilitazione.AbilitatoCerOPro(True)
         If verificheCompleteTipologia = False Then
             If Abilitazione.AbilitatoDiagnosi(True) AndAlso Abilitazione.AbilitatoContabilizzazione(True) Then
-                verificheCompleteTipologia = (progettoCorrente.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.TipologiaValutazioneBasicIntervento OrElse progettoCorrente.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.TipologiaConsultazioneCondivisaEdifici) AndAlso progettoCorrente.SoloCERTIFICAZIONE = False
+                verificheCompleteTipologia = (progettoCorrente.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi OrElse progettoCorrente.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Contabilizzazione) AndAlso progettoCorrente.SoloCERTIFICAZIONE = False
             End If
         End If
         If verificheCompleteTipologia = False Then
             If Abilitazione.AbilitatoDiagnosi(True) Then
-                verificheCompleteTipologia = progettoCorrente.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.TipologiaValutazioneBasicIntervento AndAlso progettoCorrente.SoloCERTIFICAZIONE = False
+                verificheCompleteTipologia = progettoCorrente.TipoIntervento_Legge90 = TERMOLOG.Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi AndAlso progettoCorrente.SoloCERTIFICAZIONE = False
             End If
         End If
 
@@ -271,9 +271,9 @@ Partial Public Class frmTermolog
         'sceta il motore di calcolo
         If progettoCorrente.SoloCERTIFICAZIONE Then
             If verifiche Then
-                progettoCorrente.DecretoUltimaVerifica = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90LombardiaRegolamento7_8745
+                progettoCorrente.DecretoUltimaVerifica = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
             Else
-                progettoCorrente.DecretoUltimoCalcolo = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90LombardiaRegolamento7_8745
+                progettoCorrente.DecretoUltimoCalcolo = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
                 progettoCorrente.DecretoUltimaVerifica = progettoCorrente.DecretoUltimoCalcolo
             End If
             Return True
@@ -281,15 +281,15 @@ Partial Public Class frmTermolog
 
         If verifiche Then
             If progettoCorrente.DecretoNaevlarixLombardia Then
-                progettoCorrente.DecretoUltimaVerifica = clProgetto.eDECRETO.Legge90Naevlarix
+                progettoCorrente.DecretoUltimaVerifica = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
             Else
-                progettoCorrente.DecretoUltimaVerifica = clProgetto.eDECRETO.Legge90LombardiaRegolamento7_8745
+                progettoCorrente.DecretoUltimaVerifica = clProgetto.eDECRETO.Legge90_LOMBARDIA
             End If
         Else
             If progettoCorrente.DecretoNaevlarixLombardia Then
-                progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90Naevlarix
+                progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
             Else
-                progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90LombardiaRegolamento7_8745
+                progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90_LOMBARDIA
             End If
 
 

@@ -86,7 +86,7 @@ Partial Public Class frmTermolog
     ' Logs and report are copied either way.
     If Not ClCENED_Plus_2_0.ErroreDiCalcolo AndAlso Not ClCENED_Plus_2_0.ErroreXML Then ClCENED_Plus_2_0.CopiaXML_Finale(Programma.Folder_Temp_CENED(ClGlobal.folderTemp), "StatoDiFatto")
 
-    progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.D26Giugno2015
+    progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90_LOMBARDIA
     If regionale Then
       CtrHOME_Risultati1.GridCalcolo_Grid90_InitGrid(NColonne_GridCalcolo, ctrDetrazioni.CtrIndiciCalcolo.GridCalcolo)
     Else
@@ -108,7 +108,7 @@ Partial Public Class frmTermolog
     ClGlobal.OutputXML_INVOLUCRO_ParametriDefault(quantoCalcolo, cosaCalcolo, comeCalcoloINVOLUCRO)
 
     ' Any GUID other than the building's switches the calculation to a single unit.
-    If GUIDCENEDUI <> pEdificio.GUID Then quantoCalcolo = ClGlobal.E_QUANTO_CALCOLO.CalcoloClassico_UnitàImmobiliare
+    If GUIDCENEDUI <> pEdificio.GUID Then quantoCalcolo = ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare
 
     'Parte ameno del salvtaggio devo leggere con la macchina regionale
     Dim mSalvataggio_INVOLUCRO As New clSalvataggio_Involucro_2013(quantoCalcolo, cosaCalcolo, comeCalcoloINVOLUCRO, pEdificio, progettoCorrente, FolderTemp, _
@@ -135,13 +135,13 @@ Partial Public Class frmTermolog
     End If
     CtrHOME_Risultati1.ResettaGrafici()
 
-    Dim mCl11300 As New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, ClGlobal.E_COSA_CALCOLO.Manuale, "STATODIFATTO", "STATODIFATTO", True)
+    Dim mCl11300 As New cl11300_2017("", pEdificio, progettoCorrente, FolderTemp, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
     ' The heated zones must be handed over before the envelope object is released on the next
     ' line.
     mCl11300.ZoneRiscaldate = mSalvataggio_INVOLUCRO.outINV_ZoneRiscaldate
     mSalvataggio_INVOLUCRO = Nothing
 
-    Dim mSalvataggio_Impianti As New clSalvataggio_DettagliImpianto_2013(ClGlobal.E_COSA_CALCOLO.Manuale, False, False, "", pEdificio, progettoCorrente, FolderTemp, False)
+    Dim mSalvataggio_Impianti As New clSalvataggio_DettagliImpianto_2013(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False, False, "", pEdificio, progettoCorrente, FolderTemp, False)
 
     ' Results are set aside before the plant XML is saved.
     mSalvataggio_Impianti.MettiDaParteRisultati(mCl11300)

@@ -2056,7 +2056,7 @@ Partial Public Class frmTermolog
                     ' examined.
                     For Each item In certificazione_output.CentraliTermiche_H
 
-                        If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.cmb2_FONTEENERGIARINNOVABILE) Then
+                        If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
                             'generatore che utilizzano qualsiasi FER
                             STOP_VERIFICA = True
                         End If
@@ -2066,7 +2066,7 @@ Partial Public Class frmTermolog
                     If Not STOP_VERIFICA Then
                         For Each item In certificazione_output.CentraliTermiche_W
 
-                            If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.cmb2_FONTEENERGIARINNOVABILE) Then
+                            If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
                                 'generatore che utilizzano qualsiasi FER
                                 STOP_VERIFICA = True
                             End If

@@ -202,7 +202,7 @@ Partial Public Class frmTermolog
             Programma.MessaggioDEMO("")
             Exit Sub
         End If
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_Pro_Computi, True) = False Then Exit Sub
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_GOLD, True) = False Then Exit Sub
 
         Generale_controllaChiaveNelProgramma()
 
@@ -301,7 +301,7 @@ Partial Public Class frmTermolog
     End Sub
 
     Private Sub btnInvolucro_Seleziona_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Seleziona.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.SELEZIONA)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_SELEZIONA)
     End Sub
 
     Private Sub btnInvolucro__Annulla_Click(sender As Object, e As EventArgs) Handles btnInvolucro__Annulla.Click
@@ -341,28 +341,28 @@ Partial Public Class frmTermolog
     End Sub
 
     Private Sub btnInvolucro_Disegna_Locale_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegna_Locale.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_LOCALE)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_LOCALE)
     End Sub
 
     Private Sub btnInvolucro_Disegna_ZonaNon_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegna_ZonaNon.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNALINEAZNR_1PUNTO)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_ZONANON)
     End Sub
 
 
     Private Sub btnInvolucro_Disegno_FromPuntoToLocale_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegno_FromPuntoToLocale.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_DaPUNTO_A_LOCALE)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_RICONOSCI_LOCALE_DAPUNTO)
     End Sub
 
     Private Sub btnInvolucro_Disegno_FromPuntiToLocale_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegno_FromPuntiToLocale.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_LOCALE_A_PUNTI)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_RICONOSCI_LOCALE_DAPUNTI)
     End Sub
 
     Private Sub btnInvolucro_Disegno_FromPuntoToZNR_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegno_FromPuntoToZNR.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_ZONANONRISCALDATA_DA_PUNTO)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_RICONOSCI_ZNR_DAPUNTO)
     End Sub
 
     Private Sub btnInvolucro_Disegno_FromPuntiToZNR_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegno_FromPuntiToZNR.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_ZONANONRISCALDATA_A_PUNTI)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_RICONOSCI_ZNR_DAPUNTI)
     End Sub
 
     Private Sub btnInvolucro_Disegno_FromDXFToLocale_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegno_FromDXFToLocale.Click
@@ -379,12 +379,12 @@ Partial Public Class frmTermolog
 
     Private Sub btnInvolucro_Disegna_FotoV_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegna_FotoV.Click
         ' The photo view and the thermographic view both require the renderer module.
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_Pro_Renderer, True) = False Then Exit Sub
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_GOLD, True) = False Then Exit Sub
         CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_VISTA_SALVA)
     End Sub
 
     Private Sub btnInvolucro_Disegna_Term_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Disegna_Term.Click
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_Pro_Renderer, True) = False Then Exit Sub
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.TERMOLOG_GOLD, True) = False Then Exit Sub
         CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DISEGNA_VISTA_TERMOGRAFICA)
     End Sub
 

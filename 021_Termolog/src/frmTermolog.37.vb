@@ -215,7 +215,7 @@ Partial Public Class frmTermolog
         End If
         ' As with the report, chiudi decides whether the dialog appears, and myFile is replaced by
         ' the form's output name.
-        Using form = New FrmStampaAutomatica(progettoCorrente, pEdificio, FolderTemp, myFile, ClGlobal.E_COSA_STAMPO.modello, chiudi, Path.Combine(Programma.Folder_Templates, "RelazioneModello.txt"), Nothing)
+        Using form = New FrmStampaAutomatica(progettoCorrente, pEdificio, FolderTemp, myFile, ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO, chiudi, Path.Combine(Programma.Folder_Templates, "RelazioneModello.txt"), Nothing)
             If Not chiudi Then
                 form.ShowDialog()
             End If
@@ -260,11 +260,11 @@ Partial Public Class frmTermolog
             ' Routing at the next If reads SuperBonus alone, so a project with both flags is
             ' checked for ECOBONUS but printed through SuperBonus_StampaLegge10.
             If progettoCorrente.SoloBonusFiscali Then
-                If Not cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.ECOBONUS, False) Then Exit Sub
+                If Not cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.BonusFiscali, False) Then Exit Sub
             ElseIf progettoCorrente.SuperBonus Then
                 If Not cache.SuperbonusAbilitato_MessaggioGOPRO(False) Then Exit Sub
             Else
-                If Not cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.RELAZIONI, False) Then Exit Sub
+                If Not cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista, False) Then Exit Sub
             End If
 
             If progettoCorrente.SuperBonus Then
@@ -390,43 +390,43 @@ Partial Public Class frmTermolog
         ' ModifierKeys is compared for equality, so each alternative needs exactly one modifier.
         ' Ctrl+Shift, or any other combination, falls through to plain column drawing.
         If Control.ModifierKeys = Keys.Control Then
-            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoColonnineCerchio)
+            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_ALBERO)
         ElseIf Control.ModifierKeys = Keys.Shift Then
-            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoPilastroGen)
+            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_PILASTRO)
         ElseIf Control.ModifierKeys = Keys.Alt Then
-            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoParapetto)
+            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_PARAPETTO)
         Else
-            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoColonnine)
+            CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_OSTACOLO)
         End If
     End Sub
 
     Private Sub btnDisegnaPilastro_click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_Disegna_Altro_Pilastro.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoPilastroGen)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_PILASTRO)
     End Sub
 
     Private Sub btnDisegnaColonnina_click(ByVal sender As Object, ByVal e As EventArgs)
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.CREAColonninaFULL)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_COLONNINA)
 
     End Sub
 
     Private Sub btnDisegnaParapetto_click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_Disegna_Altro_Parapetti.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoParapetto)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_PARAPETTO)
     End Sub
 
     Private Sub btnDisegnaAlbero_click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_Disegna_OstacoloAlbero.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.DisegnoColonnineCerchio)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_ALBERO)
     End Sub
 
     Private Sub btnInvolucro_AggettoV_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_AggettoV.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.IngrossamentoParetiVerticali)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_AGGETTOV)
     End Sub
 
     Private Sub btnInvolucro_AggettoO_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_AggettoO.Click
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.IngrossamentoParetiOrizzontali)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_AGGETTOH)
     End Sub
 
     Private Sub btnInvolucro_AggettoI_Click(ByVal sender As Object, ByVal e As EventArgs)
-        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.ingrossamentopareteinclinata)
+        CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_AGGETTOINCLINATO)
     End Sub
 
 #End Region

@@ -198,7 +198,7 @@ Partial Public Class frmTermolog
         CtrHOME_Zone1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
         CtrHOME_Zone1.CtrLeZone1.Nuova_Zona()
         ' When the auto-save option is on, the new zone is saved at once by clicking Registra.
-        If Strumenti.Programma.GetOpzioniZone(Strumenti.Programma.E_OPZIONI_TERMOLOG.REGISTRA_TORNA_AUTOMATICAMENTE) Then
+        If Strumenti.Programma.GetOpzioniZone(Strumenti.Programma.E_OPZIONI_TERMOLOG.ZONE_FAST) Then
             CtrHOME_Zone1.CtrLeZone1.butREGISTRA.PerformClick()
         End If
     End Sub

@@ -72,7 +72,7 @@ Partial Public Class frmTermolog
                         If ctrHOME_datiGenerali1.isInterventoPermessoProgettistaSuperbonus = False Then
                             MsgBox("Per calcolare e verificare questa tipologia di intervento è necessaria la licenza del Modulo APE E LEGGE 10", vbInformation, My.Resources.Attenzione)
 
-                            If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.APE_SUPERBONUS, False) = False Then
+                            If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista, False) = False Then
                                 ' The flag is set before RaiseClick, so it is already True when
                                 ' the click handler for the tab being reopened runs.
                                 cambioTABchiamato = True

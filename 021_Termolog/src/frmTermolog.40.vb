@@ -62,19 +62,19 @@ Partial Class frmTermolog
             ' Grids are reset only when starting from certificate 0. For any other number the
             ' existing grid setup is kept when the fill calls run.
             If daNrCert = 0 Then
-                If cosa = ctrRisultati_Legge90.E_RISULTATO.UNDEFINED OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Indici Then
+                If cosa = ctrRisultati_Legge90.E_RISULTATO.Tutto OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Indici Then
                     CtrHOME_Risultati1.GridCalcolo_Grid90_InitGrid(NColonne_GridCalcolo, CtrHOME_Risultati1.GrigliaIndiciERendimenti)
                 End If
-                If cosa = ctrRisultati_Legge90.E_RISULTATO.UNDEFINED OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Certificazione Then
+                If cosa = ctrRisultati_Legge90.E_RISULTATO.Tutto OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Certificazione Then
                     CtrHOME_Risultati1.GridCalcolo_Grid90_InitGrid(NColonne_Grid90, CtrHOME_Risultati1.getGrid90)
                 End If
             End If
 
-            If cosa = ctrRisultati_Legge90.E_RISULTATO.UNDEFINED OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Indici Then
+            If cosa = ctrRisultati_Legge90.E_RISULTATO.Tutto OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Indici Then
                 GridCalcolo_Mostra_Risultati_2013_Legge90(CtrHOME_Risultati1.GrigliaIndiciERendimenti, GUIDUI, daNrCert, "", False)
             End If
 
-            If cosa = ctrRisultati_Legge90.E_RISULTATO.UNDEFINED OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Certificazione Then
+            If cosa = ctrRisultati_Legge90.E_RISULTATO.Tutto OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Certificazione Then
                 Grid90_Mostra_Certificazione_PrincipaliRisultati_2013_Legge90(CtrHOME_Risultati1.getGrid90, GUIDUI, daNrCert)
             End If
         End If
@@ -96,7 +96,7 @@ Partial Class frmTermolog
             GridCalcolo_Mostra_Risultati_2013_Legge90_Cened(ctrDetrazioni.CtrIndiciCalcolo.GridCalcolo, GUIDUI, "")
         Else
 
-            If cosa = ctrRisultati_Legge90.E_RISULTATO.UNDEFINED OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Indici Then
+            If cosa = ctrRisultati_Legge90.E_RISULTATO.Tutto OrElse cosa = ctrRisultati_Legge90.E_RISULTATO.Indici Then
                 GridCalcolo_Mostra_Risultati_2013_Legge90(ctrDetrazioni.CtrIndiciCalcolo.GridCalcolo, GUIDUI, daNrCert, "", False)
             End If
         End If
@@ -586,7 +586,7 @@ Partial Class frmTermolog
     Private Sub btnConfronta_Nuovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfronta_Nuovo.Click, btnConfronta_NuovoREN1.Click,
         btnConfronta_NuovoREN2.Click, btnConfronta_NuovoREN3.Click, btnConfronta_NuovoREN4.Click, btnConfronta_NuovoREN5.Click, btnConfronta_NuovoREN6.Click, btnConfronta_Nuovo_Schedule.Click, btnConfronta_NuovoVariante.Click
         On Error Resume Next
-        ctrConfronta1.Scenari_NuovoScenario(sender.tag, TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UNDEFINED)
+        ctrConfronta1.Scenari_NuovoScenario(sender.tag, TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNO)
     End Sub
 
 

@@ -31,9 +31,9 @@ Partial Public Class frmTermolog
         ' Select Case True runs only the first case whose tab is selected. If no listed tab
         ' matches, nothing happens.
         Select Case True
-            Case Me.TabControlImpianti.SelectedTab Is TabH : SI_Elimina(CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-            Case Me.TabControlImpianti.SelectedTab Is TabW : SI_Elimina(CtrHOME_ACS1.CtrLeZone_Servizio_W1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.ACS)
-            Case Me.TabControlImpianti.SelectedTab Is TabC : SI_Elimina(CtrHOME_ImpiantoC1.CtrLeZone1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+            Case Me.TabControlImpianti.SelectedTab Is TabH : SI_Elimina(CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.H)
+            Case Me.TabControlImpianti.SelectedTab Is TabW : SI_Elimina(CtrHOME_ACS1.CtrLeZone_Servizio_W1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.W)
+            Case Me.TabControlImpianti.SelectedTab Is TabC : SI_Elimina(CtrHOME_ImpiantoC1.CtrLeZone1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.C)
         End Select
     End Sub
 
@@ -44,18 +44,18 @@ Partial Public Class frmTermolog
     Private Sub btnSI_Elimina_TuttiSI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSI_Elimina_TuttiSI.Click
 
         Select Case True
-            Case Me.TabControlImpianti.SelectedTab Is TabH : SI_EliminaTutti(clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-            Case Me.TabControlImpianti.SelectedTab Is TabW : SI_EliminaTutti(clDati.E_SINGOLO_SERVIZIO.ACS)
-            Case Me.TabControlImpianti.SelectedTab Is TabC : SI_EliminaTutti(clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+            Case Me.TabControlImpianti.SelectedTab Is TabH : SI_EliminaTutti(clDati.E_SINGOLO_SERVIZIO.H)
+            Case Me.TabControlImpianti.SelectedTab Is TabW : SI_EliminaTutti(clDati.E_SINGOLO_SERVIZIO.W)
+            Case Me.TabControlImpianti.SelectedTab Is TabC : SI_EliminaTutti(clDati.E_SINGOLO_SERVIZIO.C)
         End Select
     End Sub
 
     Private Sub btnSI_Modifica_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSI_Modifica.Click
         On Error Resume Next
         Select Case True
-            Case Me.TabControlImpianti.SelectedTab Is TabH : SI_Modifica(CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
-            Case Me.TabControlImpianti.SelectedTab Is TabW : SI_Modifica(CtrHOME_ACS1.CtrLeZone_Servizio_W1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.ACS)
-            Case Me.TabControlImpianti.SelectedTab Is TabC : SI_Modifica(CtrHOME_ImpiantoC1.CtrLeZone1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+            Case Me.TabControlImpianti.SelectedTab Is TabH : SI_Modifica(CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.H)
+            Case Me.TabControlImpianti.SelectedTab Is TabW : SI_Modifica(CtrHOME_ACS1.CtrLeZone_Servizio_W1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.W)
+            Case Me.TabControlImpianti.SelectedTab Is TabC : SI_Modifica(CtrHOME_ImpiantoC1.CtrLeZone1.GetGUIDSI, clDati.E_SINGOLO_SERVIZIO.C)
         End Select
     End Sub
 
@@ -63,7 +63,7 @@ Partial Public Class frmTermolog
         On Error Resume Next
         Select Case True
             Case Me.TabControlImpianti.SelectedTab Is TabH
-                Using frmsiNew As New frmSI_Nuovo(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.Riscaldamento)
+                Using frmsiNew As New frmSI_Nuovo(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.H)
                     If frmsiNew.ShowDialog = Windows.Forms.DialogResult.OK Then
                         ' The new system's branches must be saved to every zone before the grid is
                         ' reloaded, or the grid will not show them. For heating and cooling, the
@@ -75,7 +75,7 @@ Partial Public Class frmTermolog
                 End Using
 
             Case Me.TabControlImpianti.SelectedTab Is TabW
-                Using frmsiNew As New frmSI_Nuovo(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.ACS)
+                Using frmsiNew As New frmSI_Nuovo(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.W)
                     If frmsiNew.ShowDialog = Windows.Forms.DialogResult.OK Then
                         ' No activation choice is passed for hot water. The new branches always
                         ' start inactive.
@@ -85,7 +85,7 @@ Partial Public Class frmTermolog
                 End Using
 
             Case Me.TabControlImpianti.SelectedTab Is TabC
-                Using NewsiC As New frmSI_Nuovo(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.Raffrescamento)
+                Using NewsiC As New frmSI_Nuovo(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.C)
                     If NewsiC.ShowDialog = Windows.Forms.DialogResult.OK Then
                         SI_AggiungiRamificazioniAlleZone_C(NewsiC.SistemaImpiantistico.GUID, NewsiC.chkAttivaSI.Checked)
                         CtrHOME_ImpiantoC1.CtrLeZone1.Aggiorna_Per_modifiche_SI(False, True)
@@ -141,7 +141,7 @@ Partial Public Class frmTermolog
         On Error Resume Next
         Select Case True
             Case Me.TabControlImpianti.SelectedTab Is TabH
-                Using frmSI_Opzione As New frmSI_Opzioni(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Me.FolderTemp)
+                Using frmSI_Opzione As New frmSI_Opzioni(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.H, Me.FolderTemp)
                     If frmSI_Opzione.ShowDialog = Windows.Forms.DialogResult.OK Then
                         ' Only the heating refresh passes True as the first argument. Hot water
                         ' and cooling pass False after their options are confirmed.
@@ -150,14 +150,14 @@ Partial Public Class frmTermolog
                 End Using
 
             Case Me.TabControlImpianti.SelectedTab Is TabW
-                Using frmSI_Opzione As New frmSI_Opzioni(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.ACS, Me.FolderTemp)
+                Using frmSI_Opzione As New frmSI_Opzioni(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.W, Me.FolderTemp)
                     If frmSI_Opzione.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.CtrHOME_ACS1.CtrLeZone_Servizio_W1.Aggiorna_Per_modifiche_SI(False, True)
                     End If
                 End Using
 
             Case Me.TabControlImpianti.SelectedTab Is TabC
-                Using frmsi As New frmSI_Opzioni(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Me.FolderTemp)
+                Using frmsi As New frmSI_Opzioni(pEdificio(), progettoCorrente, clDati.E_SINGOLO_SERVIZIO.C, Me.FolderTemp)
                     If frmsi.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Me.CtrHOME_ImpiantoC1.CtrLeZone1.Aggiorna_Per_modifiche_SI(False, True)
                     End If
@@ -256,11 +256,11 @@ Partial Public Class frmTermolog
                     ' are set to radiators.
                     Select Case pEdificio.SistemiImpiantistici_H.Find(GUID_SI_H).Tipologia
 
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA_ACQUA
-                            Zona.Ramificazioni_H.Item(indiceRHC).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.RADIATORI
-                            Zona.Ramificazioni_H.Item(indiceRHC).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.RADIATORE
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RADIANTE
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
+                            Zona.Ramificazioni_H.Item(indiceRHC).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
+                            Zona.Ramificazioni_H.Item(indiceRHC).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                     End Select
                 End If
 

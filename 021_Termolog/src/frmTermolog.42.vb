@@ -53,11 +53,11 @@ Partial Public Class frmTermolog
         ' A service must keep at least one system: with exactly one left, nothing is changed. A
         ' count of 0 does not block.
         Select Case singoloServizio
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                 boolUnicoSInelServizio = (pEdificio.SistemiImpiantistici_H.Count = 1)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                 boolUnicoSInelServizio = (pEdificio.SistemiImpiantistici_W.Count = 1)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                 boolUnicoSInelServizio = (pEdificio.SistemiImpiantistici_C.Count = 1)
         End Select
 
@@ -75,11 +75,11 @@ Partial Public Class frmTermolog
         ' The CT_x_Elimina string stays empty unless the call sets it. Later, an empty value is
         ' taken to mean no plant room is involved.
         Select Case singoloServizio
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                 SI_Utilizzato_X_CT = Me.pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Utilizzato_Da_Qualche_CT(Me.pEdificio, CT_H_Elimina)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                 SI_Utilizzato_X_CT = Me.pEdificio.SistemiImpiantistici_W.Find(GUID_SI).Utilizzato_Da_Qualche_CT(Me.pEdificio, CT_W_Elimina)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                 SI_Utilizzato_X_CT = Me.pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Utilizzato_Da_Qualche_CT(Me.pEdificio, CT_C_Elimina)
         End Select
 
@@ -92,9 +92,9 @@ Partial Public Class frmTermolog
         ' Hot water is not checked against air-handling units, so for that service bool stays
         ' False and UTA stays Nothing.
         Select Case singoloServizio
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                 bool = Me.pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Utilizzato_Da_Qualche_UTA(Me.pEdificio, UTA_H_Elimina)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                 bool = Me.pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Utilizzato_Da_Qualche_UTA(Me.pEdificio, UTA_C_Elimina)
         End Select
 
@@ -103,12 +103,12 @@ Partial Public Class frmTermolog
         ' Only AccumuliDaElimina is used from this call. The tank type passed matches the service:
         ' SOLO_H, SOLO_W or RAFFRESCAMENTO.
         Select Case singoloServizio
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
-                Me.pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Utilizzato_Da_Qualche_Accumulo(Me.pEdificio, Archivi.cl_Accumulo.E_TIPO.SOLO_H, AccumuliDaElimina)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
-                Me.pEdificio.SistemiImpiantistici_W.Find(GUID_SI).Utilizzato_Da_Qualche_Accumulo(Me.pEdificio, Archivi.cl_Accumulo.E_TIPO.SOLO_W, AccumuliDaElimina)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
-                Me.pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Utilizzato_Da_Qualche_Accumulo(Me.pEdificio, Archivi.cl_Accumulo.E_TIPO.RAFFRESCAMENTO, AccumuliDaElimina)
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
+                Me.pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Utilizzato_Da_Qualche_Accumulo(Me.pEdificio, Archivi.cl_Accumulo.E_TIPO.Centrale, AccumuliDaElimina)
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
+                Me.pEdificio.SistemiImpiantistici_W.Find(GUID_SI).Utilizzato_Da_Qualche_Accumulo(Me.pEdificio, Archivi.cl_Accumulo.E_TIPO.Centrale, AccumuliDaElimina)
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
+                Me.pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Utilizzato_Da_Qualche_Accumulo(Me.pEdificio, Archivi.cl_Accumulo.E_TIPO.Centrale, AccumuliDaElimina)
         End Select
 
         ' The dialog appears only when a plant room or unit uses the system. The tank removal
@@ -116,13 +116,13 @@ Partial Public Class frmTermolog
         If SI_Utilizzato_X_CT Or bool Then
             Dim D_SI As String = ""
             Select Case singoloServizio
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                     ' The label is code and name joined by " - ", e.g. code 2 and name Nord give
                     ' "2 - Nord".
                     D_SI = CType(Me.pEdificio.SistemiImpiantistici_H.Find(GUID_SI), cl_SistemaImpiantistico).Codice & " - " & CType(Me.pEdificio.SistemiImpiantistici_H.Find(GUID_SI), cl_SistemaImpiantistico).Nome
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                     D_SI = CType(Me.pEdificio.SistemiImpiantistici_W.Find(GUID_SI), cl_SistemaImpiantistico).Codice & " - " & CType(Me.pEdificio.SistemiImpiantistici_W.Find(GUID_SI), cl_SistemaImpiantistico).Nome
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                     D_SI = CType(Me.pEdificio.SistemiImpiantistici_C.Find(GUID_SI), cl_SistemaImpiantistico).Codice & " - " & CType(Me.pEdificio.SistemiImpiantistici_C.Find(GUID_SI), cl_SistemaImpiantistico).Nome
             End Select
             Dim frmElimina As New frmSI_Elimina
@@ -130,7 +130,7 @@ Partial Public Class frmTermolog
             Dim UTA As Archivi.cl_UTA = Nothing
 
             Select Case singoloServizio
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                     If CT_H_Elimina <> "" Then
                         CT = Me.pEdificio.CentraliTermiche.Find(CT_H_Elimina)
                     End If
@@ -143,7 +143,7 @@ Partial Public Class frmTermolog
                     ' choice.
                     If CT_H_Elimina <> "" Then
                         frmElimina.testi(D_SI, CT.Nome, "Riscaldamento", False)
-                        If Me.pEdificio.CentraliTermiche.Find(CT_H_Elimina).Serve_SoloH = False AndAlso Me.pEdificio.CentraliTermiche.Find(CT_H_Elimina).Servizio <> E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_ESTIVA_ACS Then
+                        If Me.pEdificio.CentraliTermiche.Find(CT_H_Elimina).Serve_SoloH = False AndAlso Me.pEdificio.CentraliTermiche.Find(CT_H_Elimina).Servizio <> E_SERVIZIO_Centrale_Termica.HCW Then
                             frmElimina.EliminaServizio = True
                         Else
                             frmElimina.DisattivaEliminaServizio()
@@ -164,10 +164,10 @@ Partial Public Class frmTermolog
                                 ' Select Case True applies the first matching case. Services not
                                 ' listed keep their value.
                                 Select Case True
-                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_ESTIVA_ACS
-                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
-                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_ESTIVA
-                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE
+                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.HCW
+                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.W
+                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.C
+                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.H
                                     Case Else
                                 End Select
                             End If
@@ -180,7 +180,7 @@ Partial Public Class frmTermolog
                     Else
                         Exit Sub
                     End If
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                     If CT_W_Elimina <> "" Then
                         CT = Me.pEdificio.CentraliTermiche.Find(CT_W_Elimina)
                     End If
@@ -199,10 +199,10 @@ Partial Public Class frmTermolog
                                 SI_EliminaCentrali(CT_W_Elimina)
                             Else
                                 Select Case True
-                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE_ACS
-                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE
-                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_ESTIVA_ACS
-                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_ESTIVA
+                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.HW
+                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.H
+                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.HCW
+                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.C
                                     Case Else
                                 End Select
                             End If
@@ -210,7 +210,7 @@ Partial Public Class frmTermolog
                     Else
                         Exit Sub
                     End If
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                     If CT_C_Elimina <> "" Then
                         CT = Me.pEdificio.CentraliTermiche.Find(CT_C_Elimina)
                     End If
@@ -237,10 +237,10 @@ Partial Public Class frmTermolog
                                 SI_EliminaCentrali(CT_C_Elimina)
                             Else
                                 Select Case True
-                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE_ACS
-                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.ACQUA_CALDA_SANITARIA
-                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.CLIMATIZZAZIONE_INVERNALE
-                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO
+                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.HW
+                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.W
+                                    Case CT.Servizio = E_SERVIZIO_Centrale_Termica.H
+                                        CT.Servizio = E_SERVIZIO_Centrale_Termica.C
                                     Case Else
                                 End Select
                             End If
@@ -262,7 +262,7 @@ Partial Public Class frmTermolog
         ' i starts at 0 and only one Case runs, so it is never reused across services.
         Dim i As Integer
         Select Case singoloServizio
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                 ' After each removal the scan restarts from 0, so duplicate entries with GUID_SI
                 ' are all removed. The loop ends once i reaches Count without a match, e.g. 3
                 ' entries with no match stop at i = 3.
@@ -274,7 +274,7 @@ Partial Public Class frmTermolog
                         i = i + 1
                     End If
                 Loop
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                 Do While Me.pEdificio.SistemiImpiantistici_W.Count <> 0 AndAlso i < Me.pEdificio.SistemiImpiantistici_W.Count
                     If CType(Me.pEdificio.SistemiImpiantistici_W.Item(i), cl_SistemaImpiantistico).GUID = GUID_SI Then
                         Me.pEdificio.SistemiImpiantistici_W.RemoveAt(i)
@@ -283,7 +283,7 @@ Partial Public Class frmTermolog
                         i = i + 1
                     End If
                 Loop
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                 Do While Me.pEdificio.SistemiImpiantistici_C.Count <> 0 AndAlso i < Me.pEdificio.SistemiImpiantistici_C.Count
                     If CType(Me.pEdificio.SistemiImpiantistici_C.Item(i), cl_SistemaImpiantistico).GUID = GUID_SI Then
                         Me.pEdificio.SistemiImpiantistici_C.RemoveAt(i)
@@ -299,11 +299,11 @@ Partial Public Class frmTermolog
 
         ' Only the zone control of the affected service is refreshed.
         Select Case singoloServizio
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                 CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Aggiorna_Per_modifiche_SI(False, True)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                 CtrHOME_ACS1.CtrLeZone_Servizio_W1.Aggiorna_Per_modifiche_SI(False, True)
-            Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+            Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                 CtrHOME_ImpiantoC1.CtrLeZone1.Aggiorna_Per_modifiche_SI(False, True)
         End Select
 
@@ -333,7 +333,7 @@ Partial Public Class frmTermolog
 
             j = 0
             Select Case singoloServizio
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_INVERNALE
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.H
                     ' Going backwards keeps RemoveAt from shifting items not yet checked, so every
                     ' match is removed.
                     For j = CType(ZonaRiscaldata_13.Ramificazioni_H, System.Collections.Generic.List(Of cl_Ramificazione_H)).Count - 1 To 0 Step -1
@@ -341,7 +341,7 @@ Partial Public Class frmTermolog
                             CType(ZonaRiscaldata_13.Ramificazioni_H, System.Collections.Generic.List(Of cl_Ramificazione_H)).RemoveAt(j)
                         End If
                     Next j
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.W
                     For j = CType(ZonaRiscaldata_13.Ramificazioni_W, System.Collections.Generic.List(Of cl_Ramificazione_W)).Count - 1 To 0 Step -1
                         If (CType(ZonaRiscaldata_13.Ramificazioni_W.Item(j), cl_Ramificazione).GUID_SI = GUID_SI) Then
                             CType(ZonaRiscaldata_13.Ramificazioni_W, System.Collections.Generic.List(Of cl_Ramificazione_W)).RemoveAt(j)
@@ -356,7 +356,7 @@ Partial Public Class frmTermolog
                             End If
                         Next
                     End If
-                Case ArchiviEnum.E_SINGOLO_SERVIZIO.CLIMA_ESTIVO
+                Case ArchiviEnum.E_SINGOLO_SERVIZIO.C
                     For j = CType(ZonaRiscaldata_13.Ramificazioni_C, System.Collections.Generic.List(Of cl_Ramificazione_C)).Count - 1 To 0 Step -1
                         If (CType(ZonaRiscaldata_13.Ramificazioni_C.Item(j), cl_Ramificazione).GUID_SI = GUID_SI) Then
                             CType(ZonaRiscaldata_13.Ramificazioni_C, System.Collections.Generic.List(Of cl_Ramificazione_C)).RemoveAt(j)

@@ -28,15 +28,15 @@ Partial Public Class frmTermolog
 
         Select Case singoloServizio
 
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' A service must keep at least one system. With exactly one left, deletion is
                 ' refused before any usage check runs.
                 If pEdificio.SistemiImpiantistici_H.Count = 1 Then Impossibile = True
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 If pEdificio.SistemiImpiantistici_W.Count = 1 Then Impossibile = True
 
-            Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 If pEdificio.SistemiImpiantistici_C.Count = 1 Then Impossibile = True
 
         End Select
@@ -49,13 +49,13 @@ Partial Public Class frmTermolog
 
         ' PRIMA!!! non possibile eliminare il S.I. se qualche CT lo utilizza
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' Usage by a CT is checked before usage by a UTA. Each refusal exits before the
                 ' confirmation prompt, so nothing has been changed yet.
                 Impossibile = pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Utilizzato_Da_Qualche_CT(pEdificio, "")
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 Impossibile = pEdificio.SistemiImpiantistici_W.Find(GUID_SI).Utilizzato_Da_Qualche_CT(pEdificio, "")
-            Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Impossibile = pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Utilizzato_Da_Qualche_CT(pEdificio, "")
         End Select
 
@@ -66,11 +66,11 @@ Partial Public Class frmTermolog
 
         ' PRIMA!!! non possibile eliminare il S.I. se qualche UTA lo utilizza
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' Hot-water systems have no UTA case. For them Impossibile stays False from the CT
                 ' check they already passed.
                 Impossibile = pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Utilizzato_Da_Qualche_UTA(pEdificio, "")
-            Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 Impossibile = pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Utilizzato_Da_Qualche_UTA(pEdificio, "")
         End Select
 
@@ -84,11 +84,11 @@ Partial Public Class frmTermolog
         Dim s As String = ""
         '---MODIFICO IL MESSAGGIO
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 s = pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Codice & " - " & pEdificio.SistemiImpiantistici_H.Find(GUID_SI).Nome
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 s = pEdificio.SistemiImpiantistici_W.Find(GUID_SI).Codice & " - " & pEdificio.SistemiImpiantistici_W.Find(GUID_SI).Nome
-            Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 s = pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Codice & " - " & pEdificio.SistemiImpiantistici_C.Find(GUID_SI).Nome
         End Select
 
@@ -101,7 +101,7 @@ Partial Public Class frmTermolog
         '--- ELIMINO IL S.I. DALL'EDIFICIO
 
         Select Case singoloServizio
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 ' n starts at 0 from its declaration and goes back to 0 after each RemoveAt, so
                 ' every entry carrying GUID_SI is removed, duplicates included. The loop ends once
                 ' n reaches Count or the list is empty.
@@ -115,7 +115,7 @@ Partial Public Class frmTermolog
                     End If
                 End While
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 While pEdificio.SistemiImpiantistici_W.Count > 0
                     If n >= pEdificio.SistemiImpiantistici_W.Count Then Exit While
                     If pEdificio.SistemiImpiantistici_W.Item(n).GUID = GUID_SI Then
@@ -126,7 +126,7 @@ Partial Public Class frmTermolog
                     End If
                 End While
 
-            Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 While pEdificio.SistemiImpiantistici_C.Count > 0
                     If n >= pEdificio.SistemiImpiantistici_C.Count Then Exit While
                     If pEdificio.SistemiImpiantistici_C.Item(n).GUID = GUID_SI Then
@@ -160,14 +160,14 @@ Partial Public Class frmTermolog
             Ramificazione = 0
             Select Case singoloServizio
 
-                Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     ' Walking backwards means RemoveAt never shifts an entry that has not been
                     ' checked yet.
                     For n = Zona.Ramificazioni_H.Count - 1 To 0 Step -1
                         If Zona.Ramificazioni_H.Item(n).GUID_SI = GUID_SI Then Zona.Ramificazioni_H.RemoveAt(n)
                     Next
 
-                Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     For n = Zona.Ramificazioni_W.Count - 1 To 0 Step -1
                         If Zona.Ramificazioni_W.Item(n).GUID_SI = GUID_SI Then Zona.Ramificazioni_W.RemoveAt(n)
                     Next
@@ -182,7 +182,7 @@ Partial Public Class frmTermolog
                         Next
                     End If
 
-                Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     For n = Zona.Ramificazioni_C.Count - 1 To 0 Step -1
                         If Zona.Ramificazioni_C.Item(n).GUID_SI = GUID_SI Then Zona.Ramificazioni_C.RemoveAt(n)
                     Next
@@ -199,13 +199,13 @@ Partial Public Class frmTermolog
         ' riattivo il cambiamento combo: lo devo fare prima dell'aggiornamento
         Select Case singoloServizio
             ' This is the same refresh as after an edit, but with False as the first argument.
-            Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Aggiorna_Per_modifiche_SI(False, True)
 
-            Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 CtrHOME_ACS1.CtrLeZone_Servizio_W1.Aggiorna_Per_modifiche_SI(False, True)
 
-            Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 CtrHOME_ImpiantoC1.CtrLeZone1.Aggiorna_Per_modifiche_SI(False, True)
         End Select
 
@@ -225,12 +225,12 @@ Partial Public Class frmTermolog
         Using sb As New frmSI_Nuovo(pEdificio, progettoCorrente, singoloServizio)
             '- solo se modifico
             Select Case singoloServizio
-                Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     ' The dialog receives the object returned by Find for the chosen service.
                     sb.SistemaImpiantistico = pEdificio.SistemiImpiantistici_H.Find(GUID_SI)
-                Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     sb.SistemaImpiantistico = pEdificio.SistemiImpiantistici_W.Find(GUID_SI)
-                Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     sb.SistemaImpiantistico = pEdificio.SistemiImpiantistici_C.Find(GUID_SI)
             End Select
 
@@ -240,13 +240,13 @@ Partial Public Class frmTermolog
                 ' riattivo il cambiamento combo: lo devo fare prima dell'aggiornamento
 
                 Select Case singoloServizio
-                    Case clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case clDati.E_SINGOLO_SERVIZIO.H
                         CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Aggiorna_Per_modifiche_SI(True, True)
 
-                    Case clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA_SANITARIA
+                    Case clDati.E_SINGOLO_SERVIZIO.W
                         CtrHOME_ACS1.CtrLeZone_Servizio_W1.Aggiorna_Per_modifiche_SI(True, True)
 
-                    Case clDati.E_SINGOLO_SERVIZIO.CONDIZIONAMENTO
+                    Case clDati.E_SINGOLO_SERVIZIO.C
                         CtrHOME_ImpiantoC1.CtrLeZone1.Aggiorna_Per_modifiche_SI(True, True)
                 End Select
             End If

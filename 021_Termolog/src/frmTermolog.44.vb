@@ -281,7 +281,7 @@ Partial Public Class frmTermolog
         If CtrHOME_Centrali1.CtrLeZone1.isLocked Then Exit Sub
         ' Photovoltaic panels need the module to be enabled; solar thermal panels have no such
         ' check.
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.FOTOVOLTAICO, False) Then Exit Sub
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Solare, False) Then Exit Sub
         ' The save and cancel panel is shown before the new panel is created, so the pending panel
         ' can be confirmed or discarded.
         CtrHOME_Centrali1.CtrLeZone1.Visualizza_Panel_Registra_Annulla()
@@ -302,8 +302,8 @@ Partial Public Class frmTermolog
         RibbonRISC_SelezionaPulsante_2014(btnRelazione_RISC_Centralizzato)
 
         ' Mixed plants of the Ris+ACS, Raf+Ris and Raf+ACS kinds all trigger this warning.
-        Dim esisteCentraleCombinata As Boolean = pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RisAcs_Misto) OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RafRis_Misto)
-        esisteCentraleCombinata = esisteCentraleCombinata OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RafAcs_Misto)
+        Dim esisteCentraleCombinata As Boolean = pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC)
+        esisteCentraleCombinata = esisteCentraleCombinata OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
         If (esisteCentraleCombinata) Then 'Sia che l'utente sta disattivando o attivando
             MsgBox("Nell'edificio sono presenti una o più centrali combinate che coprono il servizio di Riscaldamento." & vbCrLf & "Disattivando il servizio queste centrali verrano escluse dal calcolo per tutti i servizi svolti.", vbInformation, My.Resources.Resources.Attenzione)
         End If
@@ -331,7 +331,7 @@ Partial Public Class frmTermolog
 
         ' Only mixed plants whose service includes hot water, Ris+ACS and Raf+ACS, trigger this
         ' warning.
-        Dim esisteCentraleCombinata As Boolean = pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RisAcs_Misto) OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RafAcs_Misto)
+        Dim esisteCentraleCombinata As Boolean = pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
         If (esisteCentraleCombinata) Then 'Sia che l'utente sta disattivando o attivando
             MsgBox("Nell'edificio sono presenti una o più centrali combinate che coprono il servizio di ACS." & vbCrLf & "Disattivando il servizio queste centrali verrano escluse dal calcolo per tutti i servizi svolti.", vbInformation, My.Resources.Resources.Attenzione)
         End If
@@ -356,7 +356,7 @@ Partial Public Class frmTermolog
 
         ' Only mixed plants whose service includes cooling, Raf+Ris and Raf+ACS, trigger this
         ' warning.
-        Dim esisteCentraleCombinata As Boolean = pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RafRis_Misto) OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RafAcs_Misto)
+        Dim esisteCentraleCombinata As Boolean = pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC) OrElse pEdificio.CentraliTermiche.EsisteCentrale(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW)
         If (esisteCentraleCombinata) Then 'Sia che l'utente sta disattivando o attivando
             MsgBox("Nell'edificio sono presenti una o più centrali combinate che coprono il servizio di Raffrescamento." & vbCrLf & "Disattivando il servizio queste centrali verrano escluse dal calcolo per tutti i servizi svolti.", vbInformation, My.Resources.Resources.Attenzione)
         End If

@@ -69,7 +69,7 @@ Partial Public Class frmTermolog
         On Error Resume Next
         If btnStampa_EsportaXML.AutoExpandOnClick = True Then Exit Sub
         Select Case progettoCorrente.Decreto
-            Case clProgetto.eDECRETO.STANDARD_SACE
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                 btnCalcolo_Esportare_SACE.RaiseClick(eEventSource.Mouse)
             Case Else
                 btnCalcolo_Esportare_Catasto.RaiseClick()
@@ -229,22 +229,22 @@ Partial Public Class frmTermolog
             oldS += 1
             progettoCorrente.IstanzaProprieta.gb_Strutture(oldS) = New clProprietaProgetto.STRUTTURA_STRUTTURE
             With progettoCorrente.IstanzaProprieta.gb_Strutture(oldS)
-                .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.TIPO_MURO
+                .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
 
                 .spessore = 300
                 Select Case i
                     Case 1
                         .Nome = "Parete generica"
-                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE_ESTERNA
+                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
 
                     Case 2
                         .Nome = "Copertura generica"
-                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA_DIRETTA
+                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_COPERTURA
 
                     Case 3
                         .Nome = "Pavimento generico"
-                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.SOLAIO
+                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
 
                     Case 4
                         .Nome = "Porta generica"
@@ -256,7 +256,7 @@ Partial Public Class frmTermolog
                         .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                     Case 6
                         .Nome = "Finestra generica"
-                        .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.TIPO_FINESTRA
+                        .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                         .altezza = 150
                         .base = 200
                         .spessore = 0

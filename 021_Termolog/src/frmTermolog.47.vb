@@ -220,7 +220,7 @@ Partial Class frmTermolog
         ' Zones are read from index 1 to gb_numZoneNon. Zero zones skip the loop, so every
         ' matching kind is then created.
         For i As Integer = 1 To n
-            If ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i).TipoZNR = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_CONFINANTE_RISCALDATO Then terr = True
+            If ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i).TipoZNR = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then terr = True
             If ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i).TipoZNR = clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE Then ser = True
             If ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(i).TipoZNR = clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA Then znr = True
 
@@ -233,7 +233,7 @@ Partial Class frmTermolog
                     Dim z As New clZonaConfinante
                     z.Descrizione = "Edificio confinante riscaldato"
                     z.boolT_intNota = False
-                    z.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_CONFINANTE_RISCALDATO
+                    z.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE
                     z.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp))
                     clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
 
@@ -257,7 +257,7 @@ Partial Class frmTermolog
                     z.Descrizione = "Zona non riscaldata"
                     z.Btr_x_input = 0.4
                     z.listindexAmbienteConfinante = 1
-                    z.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.ALTRO
+                    z.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_8
                     z.TipoZNRindex = clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                     ' The shared zone data is reloaded after each write so the new zone is visible
                     ' to the structures that are drawn next.
@@ -306,9 +306,9 @@ Partial Class frmTermolog
             CtrDispersioni1.Ig1.AlNetto = False
         End If
         If CtrDispersioni1.Ig1.AlNetto Then
-            CtrDispersioni1.Ig1.pEdificio.FiloFisso = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.ALNETTO
+            CtrDispersioni1.Ig1.pEdificio.FiloFisso = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_SINISTRA
         Else
-            CtrDispersioni1.Ig1.pEdificio.FiloFisso = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.AMEZZERIA
+            CtrDispersioni1.Ig1.pEdificio.FiloFisso = Archivi.ElementiGrafici.Struttura.E_TIPO_ALLINEAMENTO.E_CENTRO
 
         End If
         If aggiornaFiloEdificio Then

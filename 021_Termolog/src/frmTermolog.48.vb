@@ -129,11 +129,11 @@ Partial Public Class frmTermolog
                         ColInv.RetrieveFromDB_TutteLeDispersioniDiZonaRiscaldata(.id, connessione)
                         For Each d In ColInv
                             Select Case d.tipoStrutt
-                                Case clProprietaProgetto.E_TIPO_STRUTTURA.TRASPARENTE
+                                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                                     DispMlin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(FolderTemp), d.IDStruttura, connessione)
                                     LFinestre.Add(New Tuple(Of String, Double, Double, String)(d.nome, DispMlin.U, DispMlin.primoCoeffTrasmSolare.g_gl_n, d.DirezioneEsteso)) 'crea lista delle finestre per casaclima
-                                Case clProprietaProgetto.E_TIPO_STRUTTURA.VERTICALE,
-                                    clProprietaProgetto.E_TIPO_STRUTTURA.ORIZZONTALE
+                                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA,
+                                    clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                                     ' Layers are deduplicated by dispersion name, so the first
                                     ' occurrence wins. A name is only added once it has been
                                     ' recorded, so a rejected name is checked again when it
@@ -142,10 +142,10 @@ Partial Public Class frmTermolog
                                     ' Only dispersions with no direction are loaded, and the
                                     ' comparison ignores case. Of those, only ground-floor
                                     ' types become layers.
-                                    If d.Verso.ToUpper = clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.NESSUNA).ToUpper Then
+                                    If d.Verso.ToUpper = clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.Nessuno).ToUpper Then
                                         DispCDT.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(FolderTemp), d.IDStruttura, False, connessione)
-                                        If DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SOLAIO_ON_GROUND OrElse
-                                        DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SOLETTA_CONTROTERRA Then
+                                        If DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO OrElse
+                                        DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.CONTROTERRA Then
                                             LStrutt.Add(New Tuple(Of String, Double, Double, Double, Double)(DispCDT.Nome, DispCDT.U, DispCDT.SfasamentoTemporale, DispCDT.SfasamentoAttenuazione, DispCDT.Sfasamento_Y11_Modulo))
                                             ListaNomi.Add(d.nome)
                                         End If
@@ -341,7 +341,7 @@ avanti:
             ' For a multi-unit whole-building export, HprimoT_PRO is replaced by a value
             ' recomputed over all heated zones of the envelope.
             If String.IsNullOrEmpty(guidUI) AndAlso edificio.UnitàImmobiliari.Count > 1 Then
-                Dim FInv = mdRisultati11300.CalcolaInvolucro(edificio.GUID, E_QUANTO_CALCOLO.TUTTI, edificio, prog, clGlobal.folderTemp)
+                Dim FInv = mdRisultati11300.CalcolaInvolucro(edificio.GUID, E_QUANTO_CALCOLO.Tutto, edificio, prog, clGlobal.folderTemp)
                 Dim x = New cl11300_2017("", edificio, prog, clGlobal.folderTemp, 0, "STATODIFATTO", "STATODIFATTO", True)
                 oCasa.fabbisognoRiscaldamento.Ht = x.Epix7_HprimoT(FInv.ZoneRiscaldate_INV, "")
             End If

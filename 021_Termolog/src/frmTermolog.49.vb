@@ -94,9 +94,9 @@ Partial Public Class frmTermolog
 
         ' The expired-subscription button is added only when all three hold: the subscription is
         ' expired, the customer code is above zero, and the expiry date's year is after 1999.
-        If TERMOLOG.Strumenti.Abilitazione.Abbonamento_Scaduto(TERMOLOG.Strumenti.Abilitazione.ABBONAMENTO_PACCHETTI.DALNOTIX) Then
+        If TERMOLOG.Strumenti.Abilitazione.Abbonamento_Scaduto(TERMOLOG.Strumenti.Abilitazione.ABBONAMENTO_PACCHETTI.TERMOLOG) Then
             If TERMOLOG.Strumenti.Abilitazione.CodiceClienteStrong > 0 Then
-                If TERMOLOG.Strumenti.Abilitazione.Abbonamento_GetDataExp(TERMOLOG.Strumenti.Abilitazione.ABBONAMENTO_PACCHETTI.DALNOTIX).Year > 1999 Then
+                If TERMOLOG.Strumenti.Abilitazione.Abbonamento_GetDataExp(TERMOLOG.Strumenti.Abilitazione.ABBONAMENTO_PACCHETTI.TERMOLOG).Year > 1999 Then
                     ' non ancora pagato
                     b = creaPulsante("", "btnHelp_SelfService_relazione_cfp", My.Resources.Resources.abbonamento, False, False, String.Empty, RibbonBarRelazione_Last, -1)
                     b.Tag = TERMOLOG.Strumenti.frmFAQnew.E_COSA_ESPONGO.RELAZIONE
@@ -291,21 +291,21 @@ Partial Public Class frmTermolog
             Case TABAttuale Is newTabRelazione
                 frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.RELAZIONE
             Case TABAttuale Is newTabZone
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.ZONE
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_zone
             Case TABAttuale Is newTabStrutture
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.STRUTTURE
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_strutture
             Case TABAttuale Is newTabInvolucro
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.INVOLUCRO
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_involucro
             Case TABAttuale Is NewTABImpianti
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.IMPIANTI
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_centrali
             Case TABAttuale Is newTabVerifiche
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.VERIFICHE
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_verifiche
             Case TABAttuale Is newTabCalcolo
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.CALCOLO
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_calcolo
             Case TABAttuale Is newTABConfronta
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.DISPERSIONI
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_confronta
             Case TABAttuale Is NewTABStampa
-                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.STAMPE
+                frmHelpSelfService.CosaEspongo = Strumenti.frmFAQnew.E_COSA_ESPONGO.legge10_stampa
             Case Else
         End Select
 
@@ -516,7 +516,7 @@ Partial Public Class frmTermolog
         Else
             ' Without the Acustilog module nothing is saved. Otherwise the report is saved and
             ' compressed first, so the file at PathRelXCorrente is current.
-            If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.ACUSTILOG, False) Then Exit Sub
+            If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Acustica, False) Then Exit Sub
             IO_SalvaEComprimi_Relazione(False, False)
             ' If the saved file is still missing after that save, the user is told to save the
             ' report and nothing is opened.

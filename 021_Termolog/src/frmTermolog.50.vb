@@ -94,7 +94,7 @@ Partial Public Class frmTermolog
             For i As Integer = 0 To Scenario.Sostituzioni.Count - 1
                 S = S & "|" & Scenario.Sostituzioni(i).GUID
                 'Lo scenario è di tipo EPIX intervento analogo a un intervallo e ha la stessa sostituzione
-                If Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.Epix_14_Intervallo OrElse Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.Epix_15_Intervallo Then
+                If Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO OrElse Scenario.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO Then
                     Dim Scenari = ctrConfronta1.GetScenariStampa
                     For s1 As Integer = 0 To Scenari.Count - 1
                         If Scenari(s1).GUID <> Scenario.GUID Then
@@ -135,72 +135,72 @@ Partial Public Class frmTermolog
 
                 ' Building-level caps are added first, so for a code present at both levels the
                 ' building value is the one sent.
-                Massimale = Scenario.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.ECOBONUS2020).MassimaliEdificio
+                Massimale = Scenario.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).MassimaliEdificio
 
 
                 'Aggiunge i bonus selezionati come condominiali**************
                 For Each massi As MassimaleIntervento In Massimale.Interventi.Values
                     If Massimale.InterventoPresente(massi.TipoIntervento) Then
                         Select Case massi.TipoIntervento
-                            Case MassimaleIntervento.TipoInterventoMassimale.ImpiantoBiomassa
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 ' Each entry is code|cap&. Str always uses a period and puts a
                                 ' leading space before positive numbers, e.g. "IM05| 30000&".
                                 BonusSelezionati = BonusSelezionati & "IM05|" & Str(massi.SpesaMassima) & "&"
-                            Case MassimaleIntervento.TipoInterventoMassimale.ImpiantoBiomassa_PELLET
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 BonusSelezionati = BonusSelezionati & "IM12|" & Str(massi.SpesaMassima) & "&"
                             ' Thermal insulation adds no entry here.
-                            Case MassimaleIntervento.TipoInterventoMassimale.IsolamentoTermico
-                            Case MassimaleIntervento.TipoInterventoMassimale.PompaCalore
+                            Case MassimaleIntervento.TipoInterventoMassimale.Strutture
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 BonusSelezionati = BonusSelezionati & "IM10|" & Str(massi.SpesaMassima) & "&"
-                            Case MassimaleIntervento.TipoInterventoMassimale.ScambiatoreCalore
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 BonusSelezionati = BonusSelezionati & "IM11|" & Str(massi.SpesaMassima) & "&"
-                            Case MassimaleIntervento.TipoInterventoMassimale.Ibrido
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 BonusSelezionati = BonusSelezionati & "IM13|" & Str(massi.SpesaMassima) & "&"
-                            Case MassimaleIntervento.TipoInterventoMassimale.CaldaiaIcondensazione_TR
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 BonusSelezionati = BonusSelezionati & "IM08|" & Str(massi.SpesaMassima) & "&"
                             Case MassimaleIntervento.TipoInterventoMassimale.SolareTermico
                                 BonusSelezionati = BonusSelezionati & "IM03|" & Str(massi.SpesaMassima) & "&"
-                            Case MassimaleIntervento.TipoInterventoMassimale.Relamping
+                            Case MassimaleIntervento.TipoInterventoMassimale.Illuminazione
                                 BonusSelezionati = BonusSelezionati & "IM01|" & Str(massi.SpesaMassima) & "&"
                             Case MassimaleIntervento.TipoInterventoMassimale.Ventilazione
                                 BonusSelezionati = BonusSelezionati & "IM04|" & Str(massi.SpesaMassima) & "&"
-                            Case MassimaleIntervento.TipoInterventoMassimale.GeneratoreCariaICPF
+                            Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                 BonusSelezionati = BonusSelezionati & "IM02|" & Str(massi.SpesaMassima) & "&"
                         End Select
                     End If
                 Next
 
                 'Aggiunge i bonus selezionati UI**************
-                For Each MassimaleU As MassimaleUI In Scenario.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.ECOBONUS2020).MassimaliUI.Values
+                For Each MassimaleU As MassimaleUI In Scenario.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).MassimaliUI.Values
                     Dim Pompacalorepresente As Boolean = True
                     For Each massi As MassimaleIntervento In MassimaleU.Interventi.Values
                         If MassimaleU.InterventoPresente(massi.TipoIntervento) Then
                             Select Case massi.TipoIntervento
-                                Case MassimaleIntervento.TipoInterventoMassimale.ImpiantoBiomassa
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM05") Then BonusSelezionati = BonusSelezionati & "IM05|" & Str(massi.SpesaMassima) & "&"
-                                Case MassimaleIntervento.TipoInterventoMassimale.ImpiantoBiomassa_PELLET
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM12") Then BonusSelezionati = BonusSelezionati & "IM12|" & Str(massi.SpesaMassima) & "&"
                                 ' Thermal insulation adds no entry here either.
-                                Case MassimaleIntervento.TipoInterventoMassimale.IsolamentoTermico
+                                Case MassimaleIntervento.TipoInterventoMassimale.Strutture
 
-                                Case MassimaleIntervento.TipoInterventoMassimale.PompaCalore
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM10") Then BonusSelezionati = BonusSelezionati & "IM10|" & Str(massi.SpesaMassima) & "&"
 
-                                Case MassimaleIntervento.TipoInterventoMassimale.ScambiatoreCalore
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM11") Then BonusSelezionati = BonusSelezionati & "IM11|" & Str(massi.SpesaMassima) & "&"
-                                Case MassimaleIntervento.TipoInterventoMassimale.Ibrido
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM13") Then BonusSelezionati = BonusSelezionati & "IM13|" & Str(massi.SpesaMassima) & "&"
 
-                                Case MassimaleIntervento.TipoInterventoMassimale.CaldaiaIcondensazione_TR
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM08") Then BonusSelezionati = BonusSelezionati & "IM08|" & Str(massi.SpesaMassima) & "&"
                                 Case MassimaleIntervento.TipoInterventoMassimale.SolareTermico
                                     If Not BonusSelezionati.Contains("IM03") Then BonusSelezionati = BonusSelezionati & "IM03|" & Str(massi.SpesaMassima) & "&"
-                                Case MassimaleIntervento.TipoInterventoMassimale.Relamping
+                                Case MassimaleIntervento.TipoInterventoMassimale.Illuminazione
                                     If Not BonusSelezionati.Contains("IM01") Then BonusSelezionati = BonusSelezionati & "IM01|" & Str(massi.SpesaMassima) & "&"
                                 Case MassimaleIntervento.TipoInterventoMassimale.Ventilazione
                                     If Not BonusSelezionati.Contains("IM04") Then BonusSelezionati = BonusSelezionati & "IM04|" & Str(massi.SpesaMassima) & "&"
 
-                                Case MassimaleIntervento.TipoInterventoMassimale.GeneratoreCariaICPF
+                                Case MassimaleIntervento.TipoInterventoMassimale.Generatore
                                     If Not BonusSelezionati.Contains("IM02") Then BonusSelezionati = BonusSelezionati & "IM02|" & Str(massi.SpesaMassima) & "&"
                             End Select
                         End If
@@ -218,9 +218,9 @@ Partial Public Class frmTermolog
                         ' The i-th MiTE cap is read against the i-th substitution of the scenario,
                         ' so both lists must keep the same order.
                         Select Case Scenario.Sostituzioni(i).Tipo
-                            Case Sostituzione.E_TIPO_SOSTITUZIONES.Isolamento, Sostituzione.E_TIPO_SOSTITUZIONES.Serramenti, Sostituzione.E_TIPO_SOSTITUZIONES.GenericoMiTE_Area, Sostituzione.E_TIPO_SOSTITUZIONES.GenericoMiTE_Impiantofotovoltaico
+                            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE, Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                                 AreaMiTE = Scenario.Sostituzioni(i).Area
-                            Case Sostituzione.E_TIPO_SOSTITUZIONES.GeneratoreTermico
+                            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                                 Dim cc1 = ClGlobal.edificio.CentraliTermiche.Find(Scenario.Sostituzioni(i).GUIDCentraleNuova)
                                 If cc1 IsNot Nothing Then
                                     ' A plant that only serves domestic hot water uses a quantity
@@ -238,7 +238,7 @@ Partial Public Class frmTermolog
                                             ' plus a 6 kW electric unit gives 6. Otherwise every
                                             ' generator's nominal power is summed.
                                             If iskibrido Then
-                                                If gr.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricaAPannelli OrElse gr.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricaRes Then
+                                                If gr.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA OrElse gr.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA Then
                                                     pot = pot + gr.Pn(False, False)
                                                 End If
                                             Else
@@ -248,13 +248,13 @@ Partial Public Class frmTermolog
                                         AreaMiTE = pot
                                     End If
                                 End If
-                            Case Sostituzione.E_TIPO_SOSTITUZIONES.Bacs_Sistemi_di_Gestione
+                            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                                 ' For BACS the quantity is the useful floor area of the heated
                                 ' zones of all Superbonus units. The connection opened here is
                                 ' closed in this same branch.
                                 Dim dbc As SqlCeConnection = ClGlobal.ApriConnessioneDB(False)
                                 Dim ZR As New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-                                ZR.RetrieveFromDB(dbc, clCollezione_ZoneRiscaldate.E_FILTRO.UIBonusFiscali, ClGlobal.edificio, "", True, True, False)
+                                ZR.RetrieveFromDB(dbc, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, True, False)
                                 Dim tsupRiscaldata As Double = 0
                                 For Each UI In ClGlobal.edificio.UnitàImmobiliariSuperbonus
                                     For Each zr1 In ZR.Get_Zone_DiUI(UI.GUID)
@@ -394,7 +394,7 @@ Partial Public Class frmTermolog
                             ' Only the scenario last computed in the comparison control is
                             ' examined.
                             If Scenari(s1).GUID = ctrConfronta1.GUIDScenarioCalcolato Then
-                                If Scenari(s1).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Epix_20_Intervallo Then
+                                If Scenari(s1).TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA Then
                                     ' For an Epix 20 interval scenario, intervention 20 counts
                                     ' only when the project loaded from the second temp folder
                                     ' does not have EdificioNonDotatoDiSistemi_BACS set.
@@ -403,7 +403,7 @@ Partial Public Class frmTermolog
                                     If Not p1.EdificioNonDotatoDiSistemi_BACS Then TrovatoIntervento20 = True
                                 Else
                                     For s2 As Integer = 0 To Scenari(s1).Sostituzioni.Count - 1
-                                        If Scenari(s1).Sostituzioni(s2).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Bacs_Sistemi_di_Gestione Then
+                                        If Scenari(s1).Sostituzioni(s2).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
                                             TrovatoIntervento20 = True
                                             Exit For
                                         End If

@@ -79,8 +79,8 @@ Partial Public Class frmTermolog
         If File.Exists(fileScenari) Then File.Copy(fileScenari, fileSuper, True)
 
         'Blower Door
-        fileScenari = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, True, False, guidScenario, ClGlobal.E_COSA_CALCOLO.BLOWER_DOOR, False)
-        fileSuper = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.BLOWER_DOOR, False)
+        fileScenari = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, True, False, guidScenario, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
+        fileSuper = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         If File.Exists(fileSuper) Then
             If File.Exists(Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper))) Then File.Delete(Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper)))
             File.Move(fileSuper, Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper)))
@@ -109,7 +109,7 @@ Partial Public Class frmTermolog
         'West
         fileSuper = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.STANDARD, False)
         If File.Exists(Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper))) Then File.Copy(Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper)), fileSuper, True)
-        fileSuper = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.BLOWER_DOOR, False)
+        fileSuper = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         If File.Exists(Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper))) Then File.Copy(Path.Combine(folderBackupSDF, Path.GetFileName(fileSuper)), fileSuper, True)
 
         'DetaglioImpianto
@@ -256,7 +256,7 @@ Partial Public Class frmTermolog
                     ' Name = NomeDOC_RelazioneIntervento_OUTPUT(True) & "_" & scenario GUID & the
                     ' DOC extension. It must already exist for a renovation scenario.
                     Dim nomeFileStampatoSingola As String = Path.Combine(FolderTemp, StampaGenerica.NomeDOC_RelazioneIntervento_OUTPUT(True) & "_" & scenari(i).GUID & GestoreTxtControl.puntoESTENSIONE_DOC)
-                    If scenari(i).TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Ristrutturazione Then
+                    If scenari(i).TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                         If Not File.Exists(nomeFileStampatoSingola) Then
                             MsgBox("Non trovo parte dei dati necessari alla stampa. " & vbCrLf &
                            "I motivi possono dipendere da:" & vbCrLf &
@@ -278,7 +278,7 @@ Partial Public Class frmTermolog
                     stampaMisureExtra.StampaScenario(scenari(i), scenari(i).GUID, ClGlobal.prog.UIBonusFiscali, nomeFileStampato, "", status)
                     ' For a renovation, the printed report and the per-scenario file are merged in
                     ' that order into a fresh document. The result is saved over nomeFileStampato.
-                    If scenari(i).TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.Ristrutturazione Then
+                    If scenari(i).TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                         Dim newdocTT_INTERVENTO As WordDocument = New WordDocument
                         If System.IO.File.Exists(nomeFileStampato) Then TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFileNew(newdocTT_INTERVENTO, nomeFileStampato, True)
                         If System.IO.File.Exists(nomeFileStampatoSingola) Then TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFileNew(newdocTT_INTERVENTO, nomeFileStampatoSingola, False)

@@ -104,7 +104,7 @@ Partial Public Class frmTermolog
 
         On Error Resume Next
 
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PROGETT) Then Return String.Empty
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista) Then Return String.Empty
 
         IO_SalvaEComprimi_Relazione(False)
 
@@ -181,7 +181,7 @@ Partial Public Class frmTermolog
 
             If avviaModulo Then
 
-                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
+                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Progettista, nomeFile)
 
             End If
 
@@ -295,7 +295,7 @@ Partial Public Class frmTermolog
 
             If avviaModulo Then
 
-                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
+                Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Progettista, nomeFile)
 
             End If
 
@@ -347,7 +347,7 @@ Partial Public Class frmTermolog
 
         On Error Resume Next
 
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PROGETT) Then Return String.Empty
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista) Then Return String.Empty
 
         formDiagnosi.Hide()
 
@@ -404,7 +404,7 @@ Partial Public Class frmTermolog
 
         If avviaModulo Then
 
-            Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.progettist, nomeFile)
+            Strumenti.Moduli.ModuloAvvia(Strumenti.Moduli.Modulo.Progettista, nomeFile)
 
         End If
 
@@ -478,10 +478,10 @@ Partial Public Class frmTermolog
 
         'tricchetto per calcolare col superbonus
 
-        progettoCorrente.Decreto = clProgetto.eDECRETO.SuperBonus
+        progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
         ' Not restored at the end, so the last calculation is recorded as a Superbonus one.
-        progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.SuperBonus
+        progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
         Dim limiti_salvati As String = progettoCorrente.Limiti
         ' The limits are taken from the temporary decree, so this line must come after the decree
@@ -541,7 +541,7 @@ Partial Public Class frmTermolog
         usaAnagraficheFakeCENED = False
 
         progettoCorrente.Decreto = Decreto_salvato
-        progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.SuperBonus
+        progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
 
     End Sub
@@ -588,7 +588,7 @@ Partial Public Class frmTermolog
 
         'tricchetto per calcolare col superbonus
 
-        progettoCorrente.Decreto = clProgetto.eDECRETO.SuperBonus
+        progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
         If tutto Then
 
@@ -805,11 +805,11 @@ Partial Public Class frmTermolog
 
         Dim Decreto_salvato As Integer = progettoCorrente.Decreto
 
-        progettoCorrente.Decreto = clProgetto.eDECRETO.SuperBonus
+        progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
         Dim Motivazione_Salvata As Integer = progettoCorrente.MotivoRilascio
 
-        progettoCorrente.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.CAMBIO_Classificazione
+        progettoCorrente.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Altro
 
         Stampa_AQE_Legge90(pEdificio.GUID)
 

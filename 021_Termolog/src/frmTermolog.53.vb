@@ -25,9 +25,9 @@ Partial Public Class frmTermolog
         ' Decreto and MotivoRilascio are switched to the Superbonus values only while the export
         ' dialog is open, then put back, so the saved project keeps its own values.
         Dim oldDecreto As Integer = progettoCorrente.Decreto
-        progettoCorrente.Decreto = clProgetto.eDECRETO.DecretoSuperBonus
+        progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
         Dim oldMotivoR As Integer = progettoCorrente.MotivoRilascio ' In Superbonus non controllo motivo rilascio
-        progettoCorrente.MotivoRilascio = IIf(progettoCorrente.SuperBonusProgettista, clProgetto.E_MOTIVAZIONE_RILASCIO.Progettista_NuovoImpianto_o_InvolucroPER_SUPERBONUS, nrUIRisultati)
+        progettoCorrente.MotivoRilascio = IIf(progettoCorrente.SuperBonusProgettista, clProgetto.E_MOTIVAZIONE_RILASCIO.SUPERBONUS_110_Articolo119_DecretoRilancio_mod, nrUIRisultati)
         Using frm As New frmAPE2015_EsportaXML(True, salta)
             frm.ShowDialog()
         End Using
@@ -57,7 +57,7 @@ Partial Public Class frmTermolog
             End If
             ' For this scenario type the XML comes from the linked advanced project, so nothing is
             ' applied or exported here.
-            If sce.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Post_Oper_REN_Ze_Let_Louver Then
+            If sce.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                 MsgBox("Puoi esportare il file XML direttamente dal progetto avanzato. Torna nel file di progetto collegato, accedi al menù stampa ed esporta il file XML", MsgBoxStyle.Information, My.Resources.Attenzione)
                 Exit Sub
             End If
@@ -66,10 +66,10 @@ Partial Public Class frmTermolog
         End If
 
         Dim oldDecreto As Integer = progettoCorrente.Decreto
-        progettoCorrente.Decreto = clProgetto.eDECRETO.DecretoSuperBonus
+        progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
         Dim oldMotivoR As Integer = progettoCorrente.MotivoRilascio
-        progettoCorrente.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Progettista_NuovoImpianto_o_InvolucroPER_SUPERBONUS
+        progettoCorrente.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.SUPERBONUS_110_Articolo119_DecretoRilancio_mod
         Using frm As New frmAPE2015_EsportaXML(True, False)
             frm.ScenarioMigliorato = True
             frm.GuidScenario = ClGlobal.prog.SuperBonus_GUID_Scenario
@@ -136,7 +136,7 @@ Partial Public Class frmTermolog
 
             Programma.PathRelXCorrente = PathCerX
             IO_Salva()
-            ModuloAvvia(Modulo.TermoInstallazioni_Cer, PathCerX, False)
+            ModuloAvvia(Modulo.Certificatore, PathCerX, False)
             ' Remember whether Confronta was the active tab before homeApriFile reloads the
             ' project. If it was, the control is rebuilt, marked calculated and given back its
             ' scenario.
@@ -187,7 +187,7 @@ Partial Public Class frmTermolog
     Private Function IO_EsportaSuperBonusPerProgetto(nomeProgettoDaSalvare As String, diagnosi As Boolean, contabilizzazione As Boolean) As Boolean
         On Error Resume Next
 
-        If Not Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.AttestatoPrestazione, False) Then Return False
+        If Not Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.Certificatore, False) Then Return False
 
         If Not IO_SalvaEComprimi_Relazione(False, False) Then Return False
 
@@ -208,8 +208,8 @@ Partial Public Class frmTermolog
             Dim pathRelX As String = Programma.PathRelXCorrente
 
             progettoCorrente.SuperBonus = False
-            If diagnosi Then progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.IsDiagnosi_Energetica
-            If contabilizzazione Then progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RegolazioneContabilizzazione
+            If diagnosi Then progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Diagnosi
+            If contabilizzazione Then progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Contabilizzazione
             progettoCorrente.Salva(False)
             Relazione_aggiornaTuttoCon_ProgettoCorrente(False)
             '030917: tolgo il superbonus (e a questo punto decreto ultimo calcolo e decreto) ma per esportare le telecomandabili SOLO se serve!
@@ -219,7 +219,7 @@ Partial Public Class frmTermolog
             ' reopen the original RelX.
             Programma.PathRelXCorrente = nomeProgettoDaSalvare
             IO_Salva()
-            ModuloAvvia(Modulo.ModuloLegge10, nomeProgettoDaSalvare, False)
+            ModuloAvvia(Modulo.Progettista, nomeProgettoDaSalvare, False)
             homeApriFile(pathRelX, False)
             Return True
         End If
@@ -255,7 +255,7 @@ Partial Public Class frmTermolog
             ' For this scenario type nothing is applied. The Legge10 already printed from the
             ' linked project is loaded from the temp folder under a name that carries the scenario
             ' GUID, so no restore is needed.
-            If sce.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Post_Oper_REN_Ze_Let_Louver Then
+            If sce.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                 singoloNomeFileDoc = Path.Combine(FolderTemp, StampaGenerica.NomeDOC_RelazioneTecnica_OUTPUT(True) & "_" & sce.GUID & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
                 If Not File.Exists(singoloNomeFileDoc) Then
                     MsgBox("Non trovo la Legge10 per il progetto." & vbCrLf &
@@ -283,7 +283,7 @@ Partial Public Class frmTermolog
         lblStatus.Visible = True
         ' The print dialog is shown only if holdOn is still False once the form has been built.
         holdOn = False
-        Using frm As New FrmStampaAutomatica(progettoCorrente, pEdificio, FolderTemp, singoloNomeFileDoc, ClGlobal.E_COSA_STAMPO.SuperBonusClimaica, holdOn, "", ProgressBar)
+        Using frm As New FrmStampaAutomatica(progettoCorrente, pEdificio, FolderTemp, singoloNomeFileDoc, ClGlobal.E_COSA_STAMPO.ADEMPIMENTI, holdOn, "", ProgressBar)
             ' By the time the form exists the shared progress bar is filled and hidden, before any
             ' dialog appears.
             ProgressBar.Value = ProgressBar.Maximum
@@ -335,7 +335,7 @@ Partial Public Class frmTermolog
         ' The tables are built under the Superbonus decree for the selected scenario, then the
         ' previous decree is restored.
         Dim oldDecreto As Integer = progettoCorrente.Decreto
-        progettoCorrente.Decreto = clProgetto.eDECRETO.DecretoSuperBonus
+        progettoCorrente.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
         Using frm As New frmTabelleRisultati_2013(frmTabelleRisultati_2013.E_COSA.Involucro_H, pEdificio, progettoCorrente, FolderTemp, False, True, ClGlobal.prog.SuperBonus_GUID_Scenario, False)
             frm.TogliSchema()
             frm.ShowDialog()

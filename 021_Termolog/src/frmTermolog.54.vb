@@ -94,7 +94,7 @@ Partial Public Class frmTermolog
                         Dim elenco As New TERMOLOG.Archivi.Elementi.clCollezionePontiTermici
                         ' Thermal bridges are read in POSITION order, which sets the order in the
                         ' combined report.
-                        elenco.RetrieveFromDB(TERMOLOG.Archivi.ClGlobal.File_DB, TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.POSIZIONE, "", False, False, False)
+                        elenco.RetrieveFromDB(TERMOLOG.Archivi.ClGlobal.File_DB, TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.naturale, "", False, False, False)
 
                         TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(nomeFile, False, struttureDaStampare.StrutturaDaStampare(TERMOLOG.Archivi.E_STRUTTURA.PONTE_TERMICO), status, elenco)
                         status.Dispose()
@@ -430,7 +430,7 @@ Partial Public Class frmTermolog
             Return String.Empty
         End If
 
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PROGETTO, False) Then Return String.Empty
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Progettista, False) Then Return String.Empty
         ' The viewer is cleared and repainted before the long generation, so the old document does
         ' not stay visible meanwhile.
         ctrHOME_Stampa1.TextControl1.Text = ""

@@ -448,7 +448,7 @@ Partial Public Class frmTermolog
 
             If daimportare IsNot Nothing Then
 
-                If daimportare.TipoDiIntervento = Scenario.E_TIPO_REN.nrUIRisultati Then
+                If daimportare.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then
                     MsgBox("Inserisci il compenso direttamente nel progetto. Torna nel file di progetto collegato, accedi al menù Verifica e scegli COMPENSI.", MsgBoxStyle.Exclamation, "Attenzione")
                     Return False
                 End If

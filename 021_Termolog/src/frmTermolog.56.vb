@@ -375,11 +375,11 @@ Partial Public Class frmTermolog
             CtrHOME_Centrali1.CtrLeZone1.Seleziona_Elemento(Me.pEdificio.SolariTermici.Find(IDC))
             CtrHOME_Centrali1.CtrLeZone1.PannelloElimina()
         ElseIf IDC.StartsWith("H|") Then
-            SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.E_IMPIANTO_H)
+            SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.H)
         ElseIf IDC.StartsWith("W|") Then
-            SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.E_IMPIANTO_W)
+            SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.W)
         ElseIf IDC.StartsWith("C|") Then
-            SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.E_IMPIANTO_C)
+            SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.C)
         End If
     End Sub
 

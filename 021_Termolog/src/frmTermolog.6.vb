@@ -172,17 +172,17 @@ Partial Public Class frmTermolog
             ' The order decides the type when several flags are set, e.g. a SuperBonus project
             ' that is also SoloProgettoPDC is recorded as BONUS_FISCALI.
             If progettoCorrente.SuperBonus OrElse progettoCorrente.SoloBonusFiscali Then
-                fileRecente.Tipo = FileRecenti.TIPO_FILE.BONUS_FISCALI
+                fileRecente.Tipo = FileRecenti.TIPO_FILE.Incentivi
             ElseIf progettoCorrente.SoloProgettoPDC Then
-                fileRecente.Tipo = FileRecenti.TIPO_FILE.POMPA_DI_CALORE
+                fileRecente.Tipo = FileRecenti.TIPO_FILE.Pdc
             ElseIf progettoCorrente.isDinamico Then
                 fileRecente.Tipo = FileRecenti.TIPO_FILE.DINAMICO
             ElseIf progettoCorrente.TipoIntervento_Legge90 = nrUIRisultati OrElse progettoCorrente.isDiagnosiCONSIP Then
                 fileRecente.Tipo = FileRecenti.TIPO_FILE.DIAGNOSI
             ElseIf progettoCorrente.SoloCERTIFICAZIONE Then
-                fileRecente.Tipo = FileRecenti.TIPO_FILE.CERTIFICAZIONE
+                fileRecente.Tipo = FileRecenti.TIPO_FILE.APE
             Else
-                fileRecente.Tipo = FileRecenti.TIPO_FILE.PROGETTO
+                fileRecente.Tipo = FileRecenti.TIPO_FILE.Legge10
             End If
         Else
             fileRecente.RecuperaInfoDaFile()
@@ -407,7 +407,7 @@ Partial Public Class frmTermolog
     Public Function IO_EsportaPerBonusFiscali() As Boolean
         On Error Resume Next
 
-        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.BONUS_FISCALI, False) Then
+        If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.BonusFiscali, False) Then
             Return False
         End If
 

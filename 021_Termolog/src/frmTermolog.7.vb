@@ -208,7 +208,7 @@ Partial Public Class frmTermolog
         pEdificio.SistemiImpiantistici_C.Clear()
         ' Runs backwards so RemoveAt does not shift items still to be checked.
         For i = pEdificio.CentraliTermiche.Count - 1 To 0 Step -1
-            If pEdificio.CentraliTermiche(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.lato_INVERNALE_Produzione Then
+            If pEdificio.CentraliTermiche(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
                 pEdificio.CentraliTermiche.RemoveAt(i)
             End If
         Next

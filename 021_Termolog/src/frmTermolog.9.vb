@@ -182,8 +182,8 @@ Partial Public Class frmTermolog
             If pEdificio.UnitàImmobiliari(I).BeneficiariBonus.Count = 0 AndAlso pEdificio.UnitàImmobiliari(I).Dati_Aggiuntivi.IdProprietario <> 0 Then
                 Dim b As New clBeneficiario
                 b.idAnagrafica = pEdificio.UnitàImmobiliari(I).Dati_Aggiuntivi.IdProprietario
-                b.TitoloPossesso = clBeneficiario.E_TITOLO_POSSESSO.Proprietario
-                b.Tipo = clBeneficiario.E_TIPO_BENEFICIARIO.Persona_Fisica
+                b.TitoloPossesso = clBeneficiario.E_TITOLO_POSSESSO.PROPRIETARIO_COMPROPRIETARIO
+                b.Tipo = clBeneficiario.E_TIPO_BENEFICIARIO.PERSONAfISICA
                 ' A negative ID still adds a beneficiary, but without a name.
                 If b.idAnagrafica > 0 Then
                     Dim anag As New clAnagrafica

@@ -1688,12 +1688,12 @@ Partial Public Class frmTermolog
                 ' flag False, so the check runs.
                 Dim tsssknoVerifica As Boolean = False
                 For Each CT As cl_CentraleTermica In Cert.CentraliTermiche_H
-                    If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CLT) Then tsssknoVerifica = True
+                    If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO) Then tsssknoVerifica = True
                 Next
                 ' DHW plants are scanned only when no heating plant has already matched.
                 If Not tsssknoVerifica Then
                     For Each CT As cl_CentraleTermica In Cert.CentraliTermiche_W
-                        If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CLT) Then tsssknoVerifica = True
+                        If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO) Then tsssknoVerifica = True
                     Next
                 End If
                 If Not tsssknoVerifica Then

@@ -303,7 +303,7 @@ Partial Public Class frmTermolog
 
             'Uso_Vecchia_Sottopagina: frmSolareFotovoltaico_001
 
-            Using frmX As New Solare.frmSolareFotovoltaico(nomeFileSlrY, Programma.Nome_dbRelazioneCorrente(FolderTemp), Programma.Folder_Progetti(), FolderTemp, If(ClGlobal.prog.SoloCERTIFICAZIONE, Solare.frmSolareFotovoltaico.eAvvio.CERTIFICAZIONE, Solare.frmSolareFotovoltaico.eAvvio.STANDARD))
+            Using frmX As New Solare.frmSolareFotovoltaico(nomeFileSlrY, Programma.Nome_dbRelazioneCorrente(FolderTemp), Programma.Folder_Progetti(), FolderTemp, If(ClGlobal.prog.SoloCERTIFICAZIONE, Solare.frmSolareFotovoltaico.eAvvio.EsternoCerx, Solare.frmSolareFotovoltaico.eAvvio.Interno))
 
 
                 ' The designer is prepared and shown with Mostra before the modal call. Its start
@@ -479,13 +479,13 @@ Partial Public Class frmTermolog
     End Sub
 
     Private Sub btnAggetti_NuovaOstruzione_Click(sender As Object, e As EventArgs) Handles btnAggetti_NuovaOstruzione.Click
-        Aggetto_Nuovo(clAggetto.e_TIPOAGGETTO.OSTRUZIONE)
+        Aggetto_Nuovo(clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA)
     End Sub
     Private Sub btnAggetti_NuovoOrizzontale_Click(sender As Object, e As EventArgs) Handles btnAggetti_NuovoOrizzontale.Click
-        Aggetto_Nuovo(clAggetto.e_TIPOAGGETTO.ORIZZONTALE)
+        Aggetto_Nuovo(clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE)
     End Sub
     Private Sub btnAggetti_NuovoVerticale_Click(sender As Object, e As EventArgs) Handles btnAggetti_NuovoVerticale.Click
-        Aggetto_Nuovo(clAggetto.e_TIPOAGGETTO.VERTICALE)
+        Aggetto_Nuovo(clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO)
     End Sub
 
     Private Sub btnAggetto_Elimina_Click(sender As Object, e As EventArgs) Handles btnAggetto_Elimina.Click

@@ -289,8 +289,8 @@ Partial Public Class frmTermolog
                 Case E_TIPO_STRUTTURA.Ponte_termico
                     '===================================================================
                     If elencoStruttureConsigliate IsNot Nothing Then
-                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porte_finestre_balconi) Then
-                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porte_finestre_balconi).Contains(str.id) Then
+                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA) Then
+                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA).Contains(str.id) Then
                                 Continue For
                             End If
                         End If
@@ -299,7 +299,7 @@ Partial Public Class frmTermolog
                     bp.Name = String.Format(bp.Name, "KF", str.Area.ToString, IIf(str.FinestraNonRettangolare, "1", "0"))
 
                     bp.Image = Archivi.My.Resources.finestr_16
-                    bp.Tag = IG.IG.E_MODO.Porta
+                    bp.Tag = IG.IG.E_MODO.E_INSERT_FINESTRA
                     AddHandler bp.Click, AddressOf IG_DisegnaUnaStruttura
                     ' With counting active, only a category whose own count exceeds nrUIRisultati
                     ' gets folders. Otherwise the global flag decides alone.
@@ -321,7 +321,7 @@ Partial Public Class frmTermolog
                     ' structure can be drawn from several menus.
                     Dim bpTEMP As DevComponents.DotNetBar.ButtonItem = bp.Clone
                     bpTEMP.Image = Archivi.My.Resources._16_lucernaio
-                    bpTEMP.Tag = IG.IG.E_MODO.PortaFinestraLucernario
+                    bpTEMP.Tag = IG.IG.E_MODO.E_INSERT_COPERTURA_VETRATA
                     If flagPiuDiUIRisultati AndAlso str.percorso <> "" Then
                         IG_AggiornaPulsantiEdificio_CreaCartelle(bpTEMP, bpiFinestreLucenario, str.percorso, bpiStruttureInGruppiLUC)
                     Else
@@ -333,7 +333,7 @@ Partial Public Class frmTermolog
                     ' fields already set there; the icon and Tag are then overwritten.
                     bpTEMP = bpTEMP.Clone
                     bpTEMP.Image = Archivi.My.Resources.serra_superiore
-                    bpTEMP.Tag = IG.IG.E_MODO.PortaFinestra
+                    bpTEMP.Tag = IG.IG.E_MODO.E_INSERT_FINESTRASUP
                     If flagPiuDiUIRisultati AndAlso str.percorso <> "" Then
                         IG_AggiornaPulsantiEdificio_CreaCartelle(bpTEMP, bpiFinestreSOPRA, str.percorso, bpiStruttureInGruppiSOPRA)
                     Else
@@ -343,7 +343,7 @@ Partial Public Class frmTermolog
 
                     bpTEMP = bpTEMP.Clone
                     bpTEMP.Image = Archivi.My.Resources.serra_inferiore
-                    bpTEMP.Tag = IG.IG.E_MODO.PortaFinestraSera
+                    bpTEMP.Tag = IG.IG.E_MODO.E_INSERT_MURO_VETRATO
                     If flagPiuDiUIRisultati AndAlso str.percorso <> "" Then
                         IG_AggiornaPulsantiEdificio_CreaCartelle(bpTEMP, bpiFinestreMuroVetrato, str.percorso, bpiStruttureInGruppiSpaziata)
                     Else
@@ -353,12 +353,12 @@ Partial Public Class frmTermolog
                 ' Advanced bridges are always placed in folders. In this branch
                 ' flagPiuDiUIRisultati keeps its False start value, so the folder name comes from
                 ' CategoriaPonte.
-                Case E_TIPO_STRUTTURA.Ponte_termico_avanzato
+                Case E_TIPO_STRUTTURA.PONTE
 
                     '===================================================================
                     If elencoStruttureConsigliate IsNot Nothing Then
-                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponti_Termici) Then
-                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Ponti_Termici).Contains(str.id) Then
+                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE) Then
+                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE).Contains(str.id) Then
                                 Continue For
                             End If
                         End If
@@ -382,14 +382,14 @@ Partial Public Class frmTermolog
                     ' PonteVerticale sends the bridge to the vertical list, everything else goes
                     ' to the horizontal list. Each list has its own Tag and folder dictionary.
                     If str.PonteVerticale Then
-                        bp.Tag = IG.IG.E_MODO.PonteVerticale
+                        bp.Tag = IG.IG.E_MODO.E_INSERT_PONTEV
                         If flagPiuDiUIRisultati AndAlso str.percorso <> "" Then
                             IG_AggiornaPulsantiEdificio_CreaCartelle(bp, bpiPontiVERT, str.percorso, bpiStruttureInGruppiTetto)
                         Else
                             IG_AggiornaPulsantiEdificio_CreaCartelle(bp, bpiPontiVERT, str.CategoriaPonte, bpiStruttureInGruppiTetto)
                         End If
                     Else
-                        bp.Tag = IG.IG.E_MODO.PonteOrizzontale
+                        bp.Tag = IG.IG.E_MODO.E_INSERT_PONTEH
                         If flagPiuDiUIRisultati AndAlso str.percorso <> "" Then
                             IG_AggiornaPulsantiEdificio_CreaCartelle(bp, bpiPontiORIZZ, str.percorso, bpiStruttureInGruppiPontiORIZZ)
                         Else
@@ -409,14 +409,14 @@ Partial Public Class frmTermolog
                         Case E_TIPO_OPACA.Cassonetto
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetti) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetti).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
-                            bp.Tag = IG.IG.E_MODO.Parete
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_MURO
                             bp.Image = Archivi.My.Resources.cassonetto_16
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(4) > nrUIRisultati
@@ -433,15 +433,15 @@ Partial Public Class frmTermolog
                         Case E_TIPO_OPACA.copertura
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Coperture_tetti_solai_in_copertura) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Coperture_tetti_solai_in_copertura).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.copertura_16
-                            bp.Tag = IG.IG.E_MODO.Copertura
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_COPERTURA
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(5) > nrUIRisultati
                             Else
@@ -457,15 +457,15 @@ Partial Public Class frmTermolog
                         Case E_TIPO_OPACA.Porta
                             Continue For
 
-                        Case E_TIPO_OPACA.Verso_altra_zona
+                        Case E_TIPO_OPACA.E_PARETE
                             'non considera come struttura le pareti verso terreno se buttato flag analitico su terreno
                             If ClGlobal.prog.boolAnalitico_StruttureVersoTerreno And imposta_opzioni_privacy And str.verso.ToUpper = "TERRENO" Then
                                 Exit Select
                             End If
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareti_generiche_esterne) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareti_generiche_esterne).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
@@ -497,7 +497,7 @@ Partial Public Class frmTermolog
                             End If
                             ' The Tag is set after the button was added to a list. This still
                             ' works because the list holds the same ButtonItem object.
-                            bp.Tag = IG.IG.E_MODO.Parete
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_MURO
 
                         Case E_TIPO_OPACA.pavimento
                             'non considera come struttura le pareti verso terreno se buttato flag analitico su terreno
@@ -506,15 +506,15 @@ Partial Public Class frmTermolog
                             End If
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solai_interni_pavimenti_controterra) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solai_interni_pavimenti_controterra).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.solaio_16
-                            bp.Tag = IG.IG.E_MODO.Pavimento
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_PAVIMENTIO
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(1) > nrUIRisultati
                             Else
@@ -541,7 +541,7 @@ Partial Public Class frmTermolog
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.soffitto_16
-                            bp.Tag = IG.IG.E_MODO.Soffitto
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_SOFFITTO
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(2) > nrUIRisultati
                             Else
@@ -554,18 +554,18 @@ Partial Public Class frmTermolog
                             End If
                         ' These entries go to the door menu and share counter slot 3 and the
                         ' folder dictionary with the transparent structures below.
-                        Case E_TIPO_OPACA.Porta_Finestra_FuoriVista
+                        Case E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Balconi_chiusi) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Balconi_chiusi).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.porta_16
-                            bp.Tag = IG.IG.E_MODO.PortaFinestraFUORIvista
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_PORTA
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(3) > nrUIRisultati
                             Else
@@ -582,11 +582,11 @@ Partial Public Class frmTermolog
                 ' Transparent structures are listed in the door menu in the same mode as the
                 ' out-of-view door-windows, and they are checked against the same replacement
                 ' category.
-                Case E_TIPO_STRUTTURA.Struttura_trasparente
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     '===================================================================
                     If elencoStruttureConsigliate IsNot Nothing Then
-                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Balconi_chiusi) Then
-                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Balconi_chiusi).Contains(str.id) Then
+                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA) Then
+                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA).Contains(str.id) Then
                                 Continue For
                             End If
                         End If
@@ -594,7 +594,7 @@ Partial Public Class frmTermolog
                     '===================================================================
                     bp.Name = String.Format(bp.Name, "KA", "", "")
                     bp.Image = Archivi.My.Resources.porta_16
-                    bp.Tag = IG.IG.E_MODO.PortaFinestraFUORIvista
+                    bp.Tag = IG.IG.E_MODO.E_INSERT_PORTA
                     If flagSupera_numStruture AndAlso flag_conta_strutture Then
                         flagPiuDiUIRisultati = nrStrutture(3) > nrUIRisultati
                     Else
@@ -609,22 +609,22 @@ Partial Public Class frmTermolog
                     AddHandler bp.Click, AddressOf IG_DisegnaUnaStruttura
                 ' Precalculated structures mirror the opaque branch subtype by subtype. They use
                 ' code KZ, so the click handler can tell them apart through the name.
-                Case E_TIPO_STRUTTURA.Struttura_pre_calcolata
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                     bp.Name = String.Format(bp.Name, "KZ", "", "")
                     Select Case str.TipoPrecalcolata
                         Case E_TIPO_PRECALCOLATA.Cassonetto
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetti) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetti).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.cassonetto_16
-                            bp.Tag = IG.IG.E_MODO.Parete
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_MURO
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(4) > nrUIRisultati
                             Else
@@ -638,15 +638,15 @@ Partial Public Class frmTermolog
                         Case E_TIPO_PRECALCOLATA.copertura
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Coperture_tetti_solai_in_copertura) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Coperture_tetti_solai_in_copertura).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.copertura_16
-                            bp.Tag = IG.IG.E_MODO.Copertura
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_COPERTURA
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(5) > nrUIRisultati
                             Else
@@ -659,7 +659,7 @@ Partial Public Class frmTermolog
                             End If
                         ' The same TERRENO exclusion and the same exact-match partition rule apply
                         ' here as for opaque walls.
-                        Case E_TIPO_PRECALCOLATA.Verso_altra_zona
+                        Case E_TIPO_PRECALCOLATA.E_PARETE
 
                             'non considera come struttura le pareti verso terreno se buttato flag analitico su terreno
                             If ClGlobal.prog.boolAnalitico_StruttureVersoTerreno And imposta_opzioni_privacy And str.verso.ToUpper = "TERRENO" Then
@@ -667,8 +667,8 @@ Partial Public Class frmTermolog
                             End If
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareti_generiche_esterne) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pareti_generiche_esterne).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
@@ -694,7 +694,7 @@ Partial Public Class frmTermolog
                                     bpiAziendaMuro.Add(bp)
                                 End If
                             End If
-                            bp.Tag = IG.IG.E_MODO.Parete
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_MURO
 
                         Case E_TIPO_PRECALCOLATA.pavimento
 
@@ -704,15 +704,15 @@ Partial Public Class frmTermolog
                             End If
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solai_interni_pavimenti_controterra) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solai_interni_pavimenti_controterra).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.solaio_16
-                            bp.Tag = IG.IG.E_MODO.Pavimento
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_PAVIMENTIO
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(1) > nrUIRisultati
                             Else
@@ -732,15 +732,15 @@ Partial Public Class frmTermolog
                             End If
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.soffitto) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.soffitto).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.soffitto_16
-                            bp.Tag = IG.IG.E_MODO.Soffitto
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_SOFFITTO
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(2) > nrUIRisultati
                             Else
@@ -753,18 +753,18 @@ Partial Public Class frmTermolog
                             End If
                         ' Ground-facing precalculated entries are placed in the door menu, in
                         ' out-of-view door-window mode and under counter slot 3.
-                        Case E_TIPO_PRECALCOLATA.Verso_terreno
+                        Case E_TIPO_PRECALCOLATA.E_PORTE
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Balconi_chiusi) Then
-                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Balconi_chiusi).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
                             End If
                             '===================================================================
                             bp.Image = Archivi.My.Resources.porta_16
-                            bp.Tag = IG.IG.E_MODO.PortaFinestraFUORIvista
+                            bp.Tag = IG.IG.E_MODO.E_INSERT_PORTA
                             If flagSupera_numStruture AndAlso flag_conta_strutture Then
                                 flagPiuDiUIRisultati = nrStrutture(3) > nrUIRisultati
                             Else
@@ -780,18 +780,18 @@ Partial Public Class frmTermolog
                 ' These entries fill bpiPonti, which is shown in the floor menu only when
                 ' boolAnalitico_StruttureVersoTerreno is set. Their counter, slot 7, is compared
                 ' here but is not part of the global test at 193.
-                Case E_TIPO_STRUTTURA.Struttura_locale_interno
+                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     '===================================================================
                     If elencoStruttureConsigliate IsNot Nothing Then
-                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.soffitto) Then
-                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.soffitto).Contains(str.id) Then
+                        If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO) Then
+                            If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO).Contains(str.id) Then
                                 Continue For
                             End If
                         End If
                     End If
                     '===================================================================
                     bp.Name = String.Format(bp.Name, "KP", "", "")
-                    bp.Tag = IG.IG.E_MODO.Pavimento
+                    bp.Tag = IG.IG.E_MODO.E_INSERT_PAVIMENTIO
                     bp.Image = Archivi.My.Resources.solaio_16
                     If flagSupera_numStruture AndAlso flag_conta_strutture Then
                         flagPiuDiUIRisultati = nrStrutture(7) > nrUIRisultati

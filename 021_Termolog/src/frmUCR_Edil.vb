@@ -329,11 +329,11 @@ Public Class frmUCR_Edil
     ''' </summary>
     Private Sub inizializzaStruttureDati(guidUI As String)
         'cerco le strutture Involucro
-        Dim qualeCalcolare = E_QUANTO_CALCOLO.U_INTERA
+        Dim qualeCalcolare = E_QUANTO_CALCOLO.Una_Unita_Immobiliare
         ' Passing the building GUID selects the whole-building scope; any other GUID is treated as
         ' a single unit.
         If guidUI = edificio.GUID Then
-            qualeCalcolare = E_QUANTO_CALCOLO.U_CONDOMINIO
+            qualeCalcolare = E_QUANTO_CALCOLO.Tutto
         End If
 
         ' ZR and ZNR are kept in fields for PreparaStrutturePerVerifica, which must run after
@@ -351,9 +351,9 @@ Public Class frmUCR_Edil
         On Error Resume Next
         Dim tipoCert As ElencoStrutturePerVerifica.E_CERTIFICAZIONE = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
         If guidUI = edificio.GUID Then
-            tipoCert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Condominio
+            tipoCert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
         End If
-        verifiche_MILANO = New ElencoStrutturePerVerifica(tipoCert, guidUI, ElencoStrutturePerVerifica.E_COSA_VERIFICO.Verifica_trasmittanze, edificio, progettoCorrente, folderTemp)
+        verifiche_MILANO = New ElencoStrutturePerVerifica(tipoCert, guidUI, ElencoStrutturePerVerifica.E_COSA_VERIFICO.RegolamentoEdilizio_ComuneDiMilano, edificio, progettoCorrente, folderTemp)
 
         ' Each Btrx dictionary is assigned only when its zone collection exists.
         ' PreparaPerVerifica runs last so that it sees them.
@@ -568,7 +568,7 @@ Public Class frmUCR_Edil
 
         ' Stampa ignores how this dialog ends; the Legge10 case always returns False, so the
         ' export continues.
-        Using FrmStampaAutomatica As New FrmStampaAutomatica(progettoCorrente, edificio, progettoCorrente.folderTemp, percorsoDoc, ClGlobal.E_COSA_STAMPO.L10, errore, "", Nothing)
+        Using FrmStampaAutomatica As New FrmStampaAutomatica(progettoCorrente, edificio, progettoCorrente.folderTemp, percorsoDoc, ClGlobal.E_COSA_STAMPO.RELAZIONE, errore, "", Nothing)
             FrmStampaAutomatica.EscludiAllegati = True
 
             If Not errore Then
@@ -905,11 +905,11 @@ Public Class frmUCR_Edil
 
         'epgl e sua verifica (calcolo dalla tabella output)
         If Not (progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NUOVA_COSTRUZIONE AndAlso
-            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SIGNIFICATIVAMENTE_INTEGRALE AndAlso
-            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.SIGNIFICATIVAMENTE_PARZIALE AndAlso
-            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NUOVA_ADDIZIONE_VOLUMETRICA_AMPLIAMENTO_O_RIFACIMENTO AndAlso
-            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.MANUTENZIONE_STRAORDINARIA) OrElse
-            progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.DEMOLIZIONE_E_RICOSTRUZIONE Then
+            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello AndAlso
+            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello AndAlso
+            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente AndAlso
+            progettoCorrente.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria) OrElse
+            progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione Then
 
             'leggo lo xml
             Dim cosaCalcolo As ClGlobal.E_COSA_CALCOLO

@@ -53,13 +53,13 @@ Public Class frmUmedia
             If String.IsNullOrEmpty(verso) Then verso = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Verticale)
             Select Case verso.ToLower
                 Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Verticale).ToLower : Return checkTrasmittanza
-                Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Inclinato_verso_l_alto).ToLower : Return checkTrasmittanza
+                Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.INCLINATO_0).ToLower : Return checkTrasmittanza
                 Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Orizzontale).ToLower : Return checkTrasmittanza
-                Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.ZNR).ToLower : Return checkTrasmittanza
+                Case Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE).ToLower : Return checkTrasmittanza
                 Case Else : STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza = False
             End Select
         Else
-            STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza = Archivi.md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, checkTrasmittanza, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.Legge90)
+            STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza = Archivi.md_VerificheDiLegge.STRUTTURA_RICHIEDE_VERIFICA_Trasmittanza(struttura, checkTrasmittanza, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge)
         End If
     End Function
 
@@ -82,20 +82,20 @@ Public Class frmUmedia
         ' When no check is required the limit is 0. Callers then retry with the next structure of
         ' the group.
         If verificaRichiesta Then
-            Ulimite = ULimiteStrutturaDetrazioni.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.ULimite)
+            Ulimite = ULimiteStrutturaDetrazioni.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
             ' For roofs and vertical structures toward an unheated zone, the limit is replaced by
             ' the detrazioni limit of a vertical opaque structure built on the spot. If that
             ' lookup fails, On Error Resume Next keeps the limit computed just above.
-            If ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.OrizzontaleOpacoSuperiore OrElse ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.VerticaleOpacoZNR Then
-                If ULimiteStrutturaDetrazioni.Verso = Archivi.ClGlobal.E_VERSO.ZNR Then
+            If ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura OrElse ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto Then
+                If ULimiteStrutturaDetrazioni.Verso = Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                     Dim struttura As New Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
-                    struttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.elementoOpaco
-                    struttura.TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.VerticaleRibaltabieli
+                    struttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
+                    struttura.TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                     struttura.versoEnum = Archivi.ClGlobal.E_VERSO.Verticale
                     struttura.verso = Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.Verticale)
                     Dim k_limit_struttura_znr As Archivi.ULimiteStruttura = Nothing
                     SettaIstanza_ULimite(k_limit_struttura_znr, struttura, True)
-                    Ulimite = k_limit_struttura_znr.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.ULimite)
+                    Ulimite = k_limit_struttura_znr.CalcolaULimite_Struttura(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
                 End If
             End If
         End If
@@ -225,7 +225,7 @@ Public Class frmUmedia
                     ZoneRiscaldate = k.ZoneRiscaldate_INV
                     k = Nothing
                 End If
-                VerificaU_Media_Strutture = Verifica_UMedia(VerificaPerDetrazioni, ForzaVerifica, ForzaCheckU, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.certificazione_blocco_di_riscaldamento, ClGlobal.edificio.GUID, ZoneRiscaldate, DizioPesiPonti)
+                VerificaU_Media_Strutture = Verifica_UMedia(VerificaPerDetrazioni, ForzaVerifica, ForzaCheckU, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ClGlobal.edificio.GUID, ZoneRiscaldate, DizioPesiPonti)
             End If
             VerificaU_Media_Per_Tipologia = VerificaU_Media_Strutture
         Else ' unità immobiliare
@@ -235,7 +235,7 @@ Public Class frmUmedia
                 k = Nothing
             End If
             ' Zones are filtered to the selected unit before the calculation.
-            VerificaU_Media_Per_Tipologia = Verifica_UMedia(VerificaPerDetrazioni, ForzaVerifica, ForzaCheckU, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.certificazione_singola_unita_residenziale, guid, ZoneRiscaldate.Estrai_Zone_DiUI(guid), DizioPesiPonti) ' calcola U media
+            VerificaU_Media_Per_Tipologia = Verifica_UMedia(VerificaPerDetrazioni, ForzaVerifica, ForzaCheckU, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, guid, ZoneRiscaldate.Estrai_Zone_DiUI(guid), DizioPesiPonti) ' calcola U media
         End If
 
         StepProgress.CurrentStep = 2
@@ -322,7 +322,7 @@ Public Class frmUmedia
             Dim collPonti11300 As New Archivi.Elementi.clCollezionePontiTermici()
             ' carica solo i ponti per le verifiche valevoli per le detrazioni
             collPonti11300.RetrieveFromDB(ClGlobal.File_DB,
-                                          Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.NESSUNO, "", False, False, False)
+                                          Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.naturale, "", False, False, False)
             For Each pnt As Archivi.Elementi.PonteTermico In collPonti11300
                 If pnt.VerificaDetrazioni Then
                     ListPont.Add(pnt.Id)
@@ -337,10 +337,10 @@ Public Class frmUmedia
         ' given unit.
         If ZoneRiscaldate Is Nothing Then
             ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-            If _CosaCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.certificazione_blocco_di_riscaldamento Then
-                ZoneRiscaldate.RetrieveFromDB(cn, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.TUTTI, ClGlobal.edificio, "", True, True, False)
+            If _CosaCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO Then
+                ZoneRiscaldate.RetrieveFromDB(cn, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, True, False)
             Else
-                ZoneRiscaldate.RetrieveFromDB(cn, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.GUID_UNITAIMMOBILIARE, ClGlobal.edificio, _GUID, True, True, False)
+                ZoneRiscaldate.RetrieveFromDB(cn, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, ClGlobal.edificio, _GUID, True, True, False)
             End If
         End If
 
@@ -385,7 +385,7 @@ Public Class frmUmedia
             If Not ElencoStrutturePerVerifica.Verifica_UMedia_TipoOK(struttura) Then Continue For
 
             ' indicatore se ZNR
-            Dim isNOTRiscaldato2 As Boolean = (struttura.versoEnum = Archivi.ClGlobal.E_VERSO.ZNR)
+            Dim isNOTRiscaldato2 As Boolean = (struttura.versoEnum = Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE)
 
             ' si controlla se la struttura verso ZNR è dispersa
             If isNOTRiscaldato2 AndAlso Not VerificaPerDetrazioni Then Continue For
@@ -404,21 +404,21 @@ Public Class frmUmedia
             VerificaU_OK = False
 
             Select Case struttura.Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.ponteTermico
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.elementoVetrato
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     If ForzaCheckU Then
                         VerificaU_OK = True
                     Else
                         VerificaU_OK = Archivi.Elementi.Finestra.Verifica_U(struttura.id, "", cn)
                     End If
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.elementoOpaco, clProprietaProgetto.E_TIPO_STRUTTURA.TerraUGWind
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
 
                     If ForzaCheckU Then
                         VerificaU_OK = True
                     Else
                         VerificaU_OK = Archivi.Elementi.Opaca.Verifica_U(struttura.id, "", cn)
                     End If
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.elementoPrecalcolato
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                     If ForzaCheckU Then
                         VerificaU_OK = True
@@ -426,7 +426,7 @@ Public Class frmUmedia
                         VerificaU_OK = Archivi.Elementi.Precalcolata.Verifica_U(struttura.id, "", cn)
                     End If
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.PavimentoaTerra
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     If ForzaCheckU Then
                         VerificaU_OK = True
                     Else
@@ -446,13 +446,13 @@ Public Class frmUmedia
 
             ' controllo aggiuntivo per le verifiche valevoli per le detrazioni
             If VerificaPerDetrazioni AndAlso isNOTRiscaldato2 Then
-                If Not (ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.OrizzontaleOpacoSuperiore OrElse
-                        ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.VerticaleOpacoZNR) Then Continue For
+                If Not (ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura OrElse
+                        ULimiteStrutturaDetrazioni.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto) Then Continue For
             End If
 
             ' calcolo U media
             Select Case ULimiteStrutturaDetrazioni.CategoriaStruttura
-                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.VerticaleOpaco
+                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                     Calcola_UMedia(VerificaU_Media_Strutture.Verifica_Verticali_Opache, struttura, VerificaPerDetrazioni, ListPont, DizioPesiPonti, DizionarioBtrx, isNOTRiscaldato2, dispersioni, dispersioniNonRiscaldate)
 
                     ' The limit comes from the first structure of the group that yields a non-zero
@@ -463,14 +463,14 @@ Public Class frmUmedia
                     ' The same flag is written for every structure. It is true whenever
                     ' ForzaVerifica is set.
                     VerificaU_Media_Strutture.Verifica_Verticali_Opache.VerificaDiLegge_Richiesta = RICHIEDE_VERIFICA_Legge90_Trasmittanza_Strutture
-                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.OrizzontaleOpacoInferiore ' Orizzontali_Opache_Pavimento
+                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento ' Orizzontali_Opache_Pavimento
                     Calcola_UMedia(VerificaU_Media_Strutture.Verifica_Orizzontali_Opache_Pavimento, struttura, VerificaPerDetrazioni, ListPont, DizioPesiPonti, DizionarioBtrx, isNOTRiscaldato2, dispersioni, dispersioniNonRiscaldate)
 
                     If VerificaU_Media_Strutture.Verifica_Orizzontali_Opache_Pavimento.Ulimite = 0 Then
                         VerificaU_Media_Strutture.Verifica_Orizzontali_Opache_Pavimento.Ulimite = Get_ULimite(ULimiteStrutturaDetrazioni, RICHIEDE_VERIFICA_Legge90_Trasmittanza_Strutture)
                     End If
                     VerificaU_Media_Strutture.Verifica_Orizzontali_Opache_Pavimento.VerificaDiLegge_Richiesta = RICHIEDE_VERIFICA_Legge90_Trasmittanza_Strutture
-                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.OrizzontaleOpacoSuperiore, Archivi.ULimiteStruttura.Enum_CategoriaStruttura.VerticaleOpacoZNR
+                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura, Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
 
                     ' Superior and ZNR-vertical categories go to the ZNR group only for detrazioni
                     ' on ZNR structures. Otherwise they are counted as roofs.
@@ -488,7 +488,7 @@ Public Class frmUmedia
                         VerificaU_Media_Strutture.Verifica_Verticali_Orizzontali_Opache_Copertura.VerificaDiLegge_Richiesta = RICHIEDE_VERIFICA_Legge90_Trasmittanza_Strutture
                     End If
 
-                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Vetro
+                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Vetro_Legge192
                     Calcola_UMedia(VerificaU_Media_Strutture.Verifica_Verticali_Serramenti, struttura, VerificaPerDetrazioni, ListPont, DizioPesiPonti, DizionarioBtrx, isNOTRiscaldato2, dispersioni, dispersioniNonRiscaldate)
                     If VerificaU_Media_Strutture.Verifica_Verticali_Serramenti.Ulimite = 0 Then
                         VerificaU_Media_Strutture.Verifica_Verticali_Serramenti.Ulimite = Get_ULimite(ULimiteStrutturaDetrazioni, RICHIEDE_VERIFICA_Legge90_Trasmittanza_Strutture)
@@ -498,7 +498,7 @@ Public Class frmUmedia
 
                 ' Each transparent structure is added to both Serramenti and Chiusure, and both
                 ' groups get the same description. Vetro goes only to Serramenti.
-                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.VerticaleTrasparente, Archivi.ULimiteStruttura.Enum_CategoriaStruttura.OrizzontaleTrasparenteInferiore
+                Case Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Finestra, Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Porta
                     Calcola_UMedia(VerificaU_Media_Strutture.Verifica_Verticali_Serramenti, struttura, VerificaPerDetrazioni, ListPont, DizioPesiPonti, DizionarioBtrx, isNOTRiscaldato2, dispersioni, dispersioniNonRiscaldate)
                     If VerificaU_Media_Strutture.Verifica_Verticali_Serramenti.Ulimite = 0 Then
                         VerificaU_Media_Strutture.Verifica_Verticali_Serramenti.Ulimite = Get_ULimite(ULimiteStrutturaDetrazioni, RICHIEDE_VERIFICA_Legge90_Trasmittanza_Strutture)
@@ -564,8 +564,8 @@ Public Class frmUmedia
 
             ' Only opaque and precalculated structures with Insufflaggio 2 or 3 qualify. This flag
             ' divides their bridge Ψ by 1.3 and is never set in detrazioni mode.
-            Dim checkConIntercapedineOIsolato As Boolean = ((struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.elementoOpaco OrElse
-                                                             struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.elementoPrecalcolato) AndAlso
+            Dim checkConIntercapedineOIsolato As Boolean = ((struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA OrElse
+                                                             struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA) AndAlso
                                                             (struttura.Insufflaggio = 2 OrElse struttura.Insufflaggio = 3))
 
             If VerificaPerDetrazioni Then checkConIntercapedineOIsolato = False
@@ -671,7 +671,7 @@ Public Class frmUmedia
                 Try
                     ' Keeps bridges whose id is in the allowed list and whose associated key
                     ' matches a candidate.
-                    dispersioni_ponti = dispersioni.Where(Function(x) x.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponteTermico AndAlso DizioDetrazionePonti.Contains(x.IDStruttura) AndAlso listDispersioniAssociate.Contains(x.GUIDStrutturaAssociata))
+                    dispersioni_ponti = dispersioni.Where(Function(x) x.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE AndAlso DizioDetrazionePonti.Contains(x.IDStruttura) AndAlso listDispersioniAssociate.Contains(x.GUIDStrutturaAssociata))
                 Catch ex As Exception
                     LogWriter.Log.WriteException(ex)
                 End Try
@@ -709,7 +709,7 @@ Public Class frmUmedia
                                 ' as two rows.
                                 Dim elPonte As VerificaUMedia.Struttura_VerificaU = elementoVerifica.Ponte(dispPon.IDStruttura, dispPon.Verso, U)
                                 If elPonte Is Nothing Then
-                                    elPonte = New VerificaUMedia.Struttura_VerificaU(ClGlobal.prog.IstanzaProprieta.GetStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.ponteTermico, dispPon.IDStruttura, False),
+                                    elPonte = New VerificaUMedia.Struttura_VerificaU(ClGlobal.prog.IstanzaProprieta.GetStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, dispPon.IDStruttura, False),
                                                                                      conIsolanteOIntercapedine)
                                     If elPonte.VersoZNR Then elPonte.VersoDisp = dispPon.Verso
                                     elPonte.U = U
@@ -1280,8 +1280,8 @@ Public Class frmUmedia
         Using GridPrintPreview As New PrintPreviewDialogSelectPrinter()
 
             GridPrintPreview.Document = printDoc
-            GridPrintPreview.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Portrait
-            GridPrintPreview.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Normal
+            GridPrintPreview.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Verticale
+            GridPrintPreview.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Normale
             GridPrintPreview.ShowDialog()
         End Using
     End Sub

@@ -244,7 +244,7 @@ Public Class frmWizard_ImportaXMLv5
             Exit Sub
         End If
 
-        Dim inputs As New clCertificazione_OUTPUT("dummy", ClGlobal.folderTemp, "", False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.CerificazioneEnergetica, False)
+        Dim inputs As New clCertificazione_OUTPUT("dummy", ClGlobal.folderTemp, "", False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
 
         inputs.Ep_H_nren = RisultatiXML.Ep_H_nren
         inputs.Ep_W_nren = RisultatiXML.Ep_W_nren

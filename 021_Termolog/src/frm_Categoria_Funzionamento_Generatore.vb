@@ -86,10 +86,10 @@ Public Class frm_Categoria_Funzionamento_Generatore
         If Centrale IsNot Nothing Then
             Dim FlagDiretto As Boolean = False
             If Centrale.Serve_H Then
-                FlagDiretto = Centrale.Tipologia_SI_H(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Puntuale
+                FlagDiretto = Centrale.Tipologia_SI_H(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
             If Centrale.Serve_C Then
-                FlagDiretto = Centrale.Tipologia_SI_C(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Puntuale
+                FlagDiretto = Centrale.Tipologia_SI_C(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
             If FlagDiretto Then
                 chkIbrido.Enabled = False
@@ -154,12 +154,12 @@ Public Class frm_Categoria_Funzionamento_Generatore
         cmbPriorita.SelectedIndex = 0
 
         If Raffrescamento Then
-            Me.RadioPompaAssorbimentoFuocoDiretto.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpAbsDir, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento)
-            Me.RadioPompaCompressioneVapore.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpMec, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento)
+            Me.RadioPompaAssorbimentoFuocoDiretto.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
+            Me.RadioPompaCompressioneVapore.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
 
         Else
-            Me.RadioPompaAssorbimentoFuocoDiretto.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpAbsDir, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
-            Me.RadioPompaCompressioneVapore.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpMec, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+            Me.RadioPompaAssorbimentoFuocoDiretto.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+            Me.RadioPompaCompressioneVapore.Text = Archivi.clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
         End If
 
         ' Removes the String31 resource text from both labels after they are built for the current
@@ -230,13 +230,13 @@ Public Class frm_Categoria_Funzionamento_Generatore
 
         On Error Resume Next
 
-        Me.RadioGasCombustibileFossile.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Combustibile)
-        Me.RadioBiomassa.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa)
-        Me.RadioPompaCompressioneVapore.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpMec)
-        Me.RadioPompaAssorbimentoFuocoDiretto.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpAbsDir)
-        Me.RadioCogenerazione.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore)
+        Me.RadioGasCombustibileFossile.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE)
+        Me.RadioBiomassa.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA)
+        Me.RadioPompaCompressioneVapore.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE)
+        Me.RadioPompaAssorbimentoFuocoDiretto.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO)
+        Me.RadioCogenerazione.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE)
         Me.RadioTeleriscaldamento.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento)
-        Me.RadioEnergiaElettrica.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico)
+        Me.RadioEnergiaElettrica.Enabled = Archivi.clGeneratoreBase_XML.PermessaCategoria(GiaPresente_GAS, GiaPresente_BIOMASSA, nGeneratoriEsistenti, tipologia, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA)
 
         If Strumenti.Programma.IsProva() Then
             Me.RadioCogenerazione.Enabled = False
@@ -249,13 +249,13 @@ Public Class frm_Categoria_Funzionamento_Generatore
     ''' </summary>
     Function GeneratorePossibile(ByVal laCategoria As Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE) As Boolean
         Select Case laCategoria
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 Me.RadioBiomassa.Checked = True
                 Return Me.RadioBiomassa.Enabled
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Combustibile
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 Me.RadioGasCombustibileFossile.Checked = True
                 Return Me.RadioGasCombustibileFossile.Enabled
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpAbsDir, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpMec
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Me.RadioPompaAssorbimentoFuocoDiretto.Checked = True
                 Return Me.RadioPompaAssorbimentoFuocoDiretto.Enabled Or
                        Me.RadioPompaCompressioneVapore.Enabled
@@ -276,13 +276,13 @@ Public Class frm_Categoria_Funzionamento_Generatore
 
             Dim FlagDiretto As Boolean = False
             If Centrale.Serve_H Then
-                FlagDiretto = Centrale.Tipologia_SI_H(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Puntuale
+                FlagDiretto = Centrale.Tipologia_SI_H(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
             If Centrale.Serve_SoloW Then
-                FlagDiretto = Centrale.Tipologia_SI_W(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Puntuale
+                FlagDiretto = Centrale.Tipologia_SI_W(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
             If FlagDiretto Then
-                If Me.Metodo <> clProgetto.METODO_DI_CALCOLO.calcoloOrario Then
+                If Me.Metodo <> clProgetto.METODO_DI_CALCOLO.Analitico_B3 Then
                     MsgBox(My.Resources.In_presenza_di_un_sistema_diretto, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "TERMOLOG")
                     Return False
                 End If
@@ -300,25 +300,25 @@ Public Class frm_Categoria_Funzionamento_Generatore
         On Error Resume Next
 
         If Me.RadioGasCombustibileFossile.Checked Then
-            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Combustibile
+            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
             idGenArchivio = DirectCast(Me.cmbGasCombustibileFossile.SelectedItem, Archivi.Elementi.Generatore).Id
         ElseIf Me.RadioBiomassa.Checked Then
-            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
             idGenArchivio = DirectCast(Me.cmbBiomassa.SelectedItem, Archivi.Elementi.Generatore).Id
         ElseIf Me.RadioPompaCompressioneVapore.Checked Then
-            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpMec
+            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             idGenArchivio = DirectCast(Me.cmbPDC1.SelectedItem, Archivi.Elementi.Generatore).Id
         ElseIf Me.RadioPompaAssorbimentoFuocoDiretto.Checked Then
-            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CoolingPumpAbsDir
+            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
             idGenArchivio = DirectCast(Me.cmbPDC2.SelectedItem, Archivi.Elementi.Generatore).Id
         ElseIf Me.RadioCogenerazione.Checked Then
-            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
             idGenArchivio = DirectCast(Me.cmbCogeneratore.SelectedItem, Archivi.Elementi.Generatore).Id
         ElseIf Me.RadioTeleriscaldamento.Checked Then
             categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
             idGenArchivio = DirectCast(Me.cmbTelerisc.SelectedItem, Archivi.Elementi.Generatore).Id
         ElseIf Me.RadioEnergiaElettrica.Checked Then
-            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico
+            categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
             idGenArchivio = DirectCast(Me.cmbGenElettrico.SelectedItem, Archivi.Elementi.Generatore).Id
         End If
         Parallelo = Me.cmbPriorita.SelectedIndex = 0
@@ -335,13 +335,13 @@ Public Class frm_Categoria_Funzionamento_Generatore
 
         Dim flagAria As Boolean
         Select Case Centrale.Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                 Dim SI_C As cl_SistemaImpiantistico_C = edificio.SistemiImpiantistici_C.Find(Centrale.GUID_SI_C)
                 flagAria = Not SI_C.IsIdronico
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RecuperatoreTermodinamico, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CombCaminettiAmbienteTradizionali
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 Dim SI_H As cl_SistemaImpiantistico_H = edificio.SistemiImpiantistici_H.Find(Centrale.GUID_SI_H)
                 flagAria = Not SI_H.IsIdronico
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Illuminazione
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                 'SISTEMA IMPIANTISTICO DI L NON CI STA 
                 Dim SI_w As cl_SistemaImpiantistico_W = edificio.SistemiImpiantistici_W.Find(Centrale.GUID_SI_W)
                 flagAria = Not SI_w.IsIdronico
@@ -354,10 +354,10 @@ Public Class frm_Categoria_Funzionamento_Generatore
         If abilitato AndAlso Centrale IsNot Nothing Then
             Dim puntuale As Boolean = False
             If Centrale.Serve_H Then
-                puntuale = Centrale.Tipologia_SI_H(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Puntuale
+                puntuale = Centrale.Tipologia_SI_H(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
             If Centrale.Serve_C Then
-                puntuale = Centrale.Tipologia_SI_C(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Puntuale
+                puntuale = Centrale.Tipologia_SI_C(edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
             End If
             If puntuale Then
                 abilitato = False
@@ -751,19 +751,19 @@ Public Class frm_Categoria_Funzionamento_Generatore
         Dim tipo As ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE
         Select Case True
             Case Me.RadioGasCombustibileFossile.Checked
-                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.FOSSILE
+                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COMBUSTIONE
             Case Me.RadioBiomassa.Checked
-                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSA
+                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
             Case Me.RadioPompaCompressioneVapore.Checked
-                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE
+                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
             Case Me.RadioPompaAssorbimentoFuocoDiretto.Checked
-                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPA_DI_CALORE
+                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.POMPEDICALORE
             Case Me.RadioTeleriscaldamento.Checked
                 tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
             Case Me.RadioEnergiaElettrica.Checked
-                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.GENERATORE_ELETTRICO
+                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TERMOCONVETTORIELETTRICI
             Case Me.RadioCogenerazione.Checked
-                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COGENERATORE
+                tipo = ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.COGENERATORI
         End Select
 
         Dim frm As New ArchiviUI.frmGeneratoriNew(True, tipo, E_FLUIDO.TUTTI, False, False, Nothing, False)
@@ -797,7 +797,7 @@ Public Class frm_Categoria_Funzionamento_Generatore
                     If cmbBiomassa.Visible Then
                         TrovaElementoInCombo(frm.idSelezione, cmbBiomassa)
                     End If
-                Case E_SISTEMA_GENERAZIONE.FOSSILE
+                Case E_SISTEMA_GENERAZIONE.COMBUSTIONE
                     If cmbGasCombustibileFossile.Visible Then
                         TrovaElementoInCombo(frm.idSelezione, cmbGasCombustibileFossile)
                     End If
@@ -816,7 +816,7 @@ Public Class frm_Categoria_Funzionamento_Generatore
                         TrovaElementoInCombo(frm.idSelezione, cmbPDC2)
                     End If
 
-                Case E_SISTEMA_GENERAZIONE.GENERATORE_ELETTRICO
+                Case E_SISTEMA_GENERAZIONE.TERMOCONVETTOREELETTRICO
                     If cmbGenElettrico.Visible Then
                         TrovaElementoInCombo(frm.idSelezione, cmbGenElettrico)
                     End If

@@ -117,13 +117,13 @@ Public Class frm_Locale_Portata
         ' If the service matches no case, Me.Text keeps its resource title and the room name is
         ' appended to it.
         Select Case QualeServizio
-            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
+            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                 Me.Text = "RAFF - "
                 Me.pctServizio.Image = Archivi.My.Resources.Resources.aeraulico_freddo_16
-            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_CALDO
+            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                 Me.Text = "RISC - "
                 Me.pctServizio.Image = Archivi.My.Resources.Resources.aeraulico_caldo_16
-            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_ventilazione
+            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
                 Me.Text = "VENT - "
                 Me.pctServizio.Image = Archivi.My.Resources.Resources.aeraulico_ventilazione
         End Select
@@ -138,16 +138,16 @@ Public Class frm_Locale_Portata
         On Error Resume Next
 
         ' Only an unheated zone has an opening area Aw. A Trombe wall hides these fields.
-        lblAw.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata
-        lblAw2.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata
-        lblAwUM.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata
-        txtAw_Indiretta.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata
+        lblAw.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
+        lblAw2.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
+        lblAwUM.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
+        txtAw_Indiretta.Visible = PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
 
         cmbFlussoProvenienteDa_Indiretta.Items.Clear()
 
 
         Select Case PortataIndiretta.Tipologia
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
                 ' The project arrays are indexed from 1 up to the count. Only zones of type 0 or 1
                 ' are offered, and CaricaCombo uses the same filter for the direct list.
                 For i As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numZoneNon
@@ -163,7 +163,7 @@ Public Class frm_Locale_Portata
                             el = Nothing
                     End Select
                 Next i
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.MuroTrombe
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.MURO_TROMBE
                 For i As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
                     Dim strutturaMuro As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.gb_Strutture(i)
                     If strutturaMuro.muroTrombe Then
@@ -247,14 +247,14 @@ Public Class frm_Locale_Portata
         If (cmbFlussoProvenienteDa_Indiretta.SelectedIndex = -1) Then
             Dim s As String = ""
             Select Case PortataIndiretta.Tipologia
-                Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata
+                Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA
                     s = My.Resources.E_necessario_selezionare_la_zo0
-                Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.MuroTrombe
+                Case Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.MURO_TROMBE
                     s = My.Resources.E_necessario_selezionare_il_mu
             End Select
             MsgBox(s, MsgBoxStyle.Information, "TERMOLOG")
             cmbFlussoProvenienteDa_Indiretta.Focus()
-        ElseIf PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZonaNonRiscaldata Then
+        ElseIf PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA Then
             ' Text that cannot be converted makes this statement fail. Under Resume Next, Aw keeps
             ' its default 0, so the check below also rejects non-numeric input.
             Dim Aw As Single = txtAw_Indiretta.Text
@@ -369,16 +369,16 @@ Public Class frm_Locale_Portata
         ' SelectedIndex below fills cmbFunzionamentoVentilatori.
         CaricaCombo_TipologiaVentilazione()
         Select Case QualeServizio
-            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_CALDO
+            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                 lblT_ImmissioneFlussoAria.Text = My.Resources.Temperatura_invernale_di_immis
-            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
+            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                 lblT_ImmissioneFlussoAria.Text = My.Resources.Temperatura_estiva_di_immissio
-            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_ventilazione
+            Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
                 lblT_ImmissioneFlussoAria.Text = My.Resources.Temperatura_di_immissione_del_
         End Select
 
-        chkFreeCooling.Visible = QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
-        PictureBoxFreeCooling.Visible = QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
+        chkFreeCooling.Visible = QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
+        PictureBoxFreeCooling.Visible = QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
 
         ' This assignment resets the fan mode to its first entry through the handler. The stored
         ' fan mode is therefore applied only afterwards, at the Text assignment.
@@ -436,7 +436,7 @@ Public Class frm_Locale_Portata
         cmbTipologiaVentilazione.Items.Clear()
         cmbTipologiaVentilazione.Items.Add("Ventilazione meccanica controllata")
         cmbTipologiaVentilazione.Items.Add("Ventilazione ibrida (meccanica e naturale)")
-        If QualeServizio <> Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_ventilazione Then cmbTipologiaVentilazione.Items.Add("Ventilazione meccanica controllata da impianto di c" & _
+        If QualeServizio <> Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione Then cmbTipologiaVentilazione.Items.Add("Ventilazione meccanica controllata da impianto di c" & _
             "limatizzazione")
     End Sub
     Private Sub CaricaCombo()
@@ -558,7 +558,7 @@ Public Class frm_Locale_Portata
 
         ' A heating service never keeps a night flow or free cooling, whatever the hidden fields
         ' contain.
-        If QualeServizio <> Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_CALDO Then
+        If QualeServizio <> Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento Then
             VentilazioneMeccanica.qve_night = txtqve_night.Text / FT
             VentilazioneMeccanica.boolFreeCooling = chkFreeCooling.Checked
         Else
@@ -636,11 +636,11 @@ Public Class frm_Locale_Portata
             If (chkFlussoAria.Checked) Then
                 Dim s As String = ""
                 Select Case QualeServizio
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                         s = My.Resources._della_temperatura_estiva_di_i
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_CALDO
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                         s = My.Resources._della_temperatura_invernale_d
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_ventilazione
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
                         s = My.Resources._della_temperatura_invernale_d0
 
                 End Select
@@ -654,19 +654,19 @@ Public Class frm_Locale_Portata
                 ' cooling supply temperature may not be below the cooling set point. Plain
                 ' ventilation has no bound.
                 Select Case QualeServizio
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_CALDO
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                         If txtT_ImmissioneFlussoAria.Text > ZR.TempIntRiscaldamento Then
                             MsgBox(My.Resources.Il_valore_della_temperatura_in & Format(ZR.TempIntRiscaldamento, "#,##0.0") & " °C].", MsgBoxStyle.Exclamation, Titolo)
                             txtT_ImmissioneFlussoAria.Focus()
                             Exit Function
                         End If
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                         If txtT_ImmissioneFlussoAria.Text < ZR.TempIntRaffrescamento Then
                             MsgBox(My.Resources.Il_valore_della_temperatura_es & Format(ZR.TempIntRaffrescamento, "#,##0.0") & " °C].", MsgBoxStyle.Exclamation, Titolo)
                             txtT_ImmissioneFlussoAria.Focus()
                             Exit Function
                         End If
-                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_ventilazione
+                    Case Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
                 End Select
 
             End If
@@ -709,26 +709,26 @@ Public Class frm_Locale_Portata
         PanelEtahru_eff.Visible = False
         Panel_Diretta_Immissione_Estrazione.Visible = False
         Select Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Enum_FunzionamentoVentilatori(cmbFunzionamentoVentilatori.Text)
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ImmissioneEspulsione_Bilanciati
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                 Panel_qve_ext.Visible = True
                 Panel_qve_sup.Visible = True
                 PanelPreRISCPreRAFF.Visible = True
                 boolSempliceFlusso = False
                 ' Only balanced supply and extraction has a heat recovery efficiency.
                 PanelEtahru_eff.Visible = True
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ImmissioneEspulsione_NonBilanciati
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
                 Panel_qve_ext.Visible = True
                 Panel_qve_sup.Visible = True
                 PanelPreRISCPreRAFF.Visible = True
                 boolSempliceFlusso = False
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.immissione
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
                 Panel_qve_sup.Visible = True
                 PanelPreRISCPreRAFF.Visible = True
                 ' The exchange with an unheated zone or sunspace applies only to single-flow modes
                 ' of a direct flow.
                 Panel_Diretta_Immissione_Estrazione.Visible = boolDiretta
                 boolSempliceFlusso = True
-            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Estrazione
+            Case Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                 Panel_qve_ext.Visible = True
                 Panel_Diretta_Immissione_Estrazione.Visible = boolDiretta
                 boolSempliceFlusso = True
@@ -769,7 +769,7 @@ Public Class frm_Locale_Portata
     Private Sub chkFreeCooling_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkFreeCooling.CheckedChanged
         Modificato = True
         ' The night flow is asked only for cooling with free cooling on.
-        Panel_qve_night.Visible = chkFreeCooling.Checked And QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_FREDDO
+        Panel_qve_night.Visible = chkFreeCooling.Checked And QualeServizio = Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
 
     End Sub
 
@@ -828,17 +828,17 @@ Public Class frm_Locale_Portata
         ' never balanced or unbalanced supply and extraction.
         Dim vvbA As Boolean = (Not boolNaturale) And (Not boolDiretta)
         If Not vvbA Then
-            cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ImmissioneEspulsione_Bilanciati))
-            cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.ImmissioneEspulsione_NonBilanciati))
+            cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero))
+            cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero))
         End If
-        cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.immissione))
+        cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione))
         Select Case cmbTipologiaVentilazione.SelectedIndex
             Case 2
                 PanelImpiantoMistoAriaAcqua.Visible = True
             ' Every type except climatisation (index 2) also allows extraction only.
             Case Else
                 PanelImpiantoMistoAriaAcqua.Visible = False
-                cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Estrazione))
+                cmbFunzionamentoVentilatori.Items.Add(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.Stringa_FunzionamentoVentilatori(Archivi.Edificio.clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione))
         End Select
         ' Resetting the fan mode fires its handler, which updates the panels for the new list.
         cmbFunzionamentoVentilatori.SelectedIndex = 0

@@ -50,7 +50,7 @@ Partial Class frm_Locale_PortateIndirette
         '
         'GridPortateIndirette
         '
-        Me.GridPortateIndirette.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.DoubleClick
+        Me.GridPortateIndirette.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.None
         Me.GridPortateIndirette.AllowDrop = True
         Standard.Name = "Standard"
         Standard.StyleInfo.Font.Facename = "segoe ui"

@@ -100,7 +100,7 @@ Public Class frm_Locale_PortateIndirette
             ' the C branches. Any other service never blocks a deletion. Exit For leaves only the
             ' inner loop, but canRemove stays False once set.
             Select Case QualeServizio
-                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione_Meccanica
+                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                     For Each i As cl_Ramificazione_H In Me.ZR.Ramificazioni_H
                         For Each guid1 As String In i.listaGUID_PortateAriaMeccaniche
                             If guid1 = GUID Then
@@ -109,7 +109,7 @@ Public Class frm_Locale_PortateIndirette
                             End If
                         Next
                     Next
-                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.VMC_Solare
+                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                     For Each i As cl_Ramificazione_C In Me.ZR.Ramificazioni_C
                         For Each guid1 As String In i.listaGUID_PortateAriaMeccaniche
                             If guid1 = GUID Then

@@ -201,8 +201,8 @@ Public Class frm_VerificheProgetto : Inherits RensaTra.LogicalForm
 
         Using frm As New PrintPreviewDialogSelectPrinter
             frm.Document = printDocument
-            frm.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Portrait
-            frm.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Modere
+            frm.OrientamentoDocumento = PrintPreviewDialogSelectPrinter.Orientamento.Verticale
+            frm.MarginiDocumento = PrintPreviewDialogSelectPrinter.Margini.Normale
             frm.ShowDialog()
         End Using
     End Sub

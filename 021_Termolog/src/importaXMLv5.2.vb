@@ -306,10 +306,10 @@ Public Class clUCR_Edil_Docs
                     If progetto.IsCalcolatoMotoreCENED2 Then Continue For
                 Case clUCR_Edil_Doc.E_TIPO_DOC.Ponti
                     ' Ponti is required only for ALTRI_INTERVENTI.
-                    Doc.Necessario = progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ALTRI_INTERVENTI
+                    Doc.Necessario = progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi
                 Case clUCR_Edil_Doc.E_TIPO_DOC.Rinnovabili
                     ' Rinnovabili is required for every kind of work except CAMBIO_IMPIANTO.
-                    Doc.Necessario = Not progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.CAMBIO_IMPIANTO
+                    Doc.Necessario = Not progetto.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
 
             End Select
 

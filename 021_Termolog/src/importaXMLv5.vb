@@ -146,9 +146,9 @@ Partial Public Class importaXMLv5
             ' empty province from a failed lookup, selects Regionale_LOM_08. DecretoUltimoCalcolo
             ' is aligned so the project starts consistent.
             If prog.istanzaComune.Provincia = "AO" Then
-                prog.Decreto = clProgetto.eDECRETO.Regionale_AO_08
+                prog.Decreto = clProgetto.eDECRETO.legge90_VALLE_AOSTA
             Else
-                prog.Decreto = clProgetto.eDECRETO.Regionale_LOM_08
+                prog.Decreto = clProgetto.eDECRETO.Legge90_LOMBARDIA
             End If
             prog.DecretoUltimoCalcolo = prog.Decreto
 
@@ -244,27 +244,27 @@ Partial Public Class importaXMLv5
             ' motivazione is 0 to 5. Values outside 0 to 6 leave the intervention type unchanged.
             Select Case datiGenerali.tipologiaIntervento
                 Case 0
-                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuoveCostruzioni
+                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                     prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Nuova_costruzione
                 Case 1
 
-                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuoveCostruzioni
+                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                 Case 2
 
-                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.LeggeBuongoverno
+                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 Case 3
 
-                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneSostituzioneImpiantiTermici
+                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                 Case 4
 
                     prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi
                 Case 5
 
-                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RristruturazioneImportante
+                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
 
                 Case 6
 
-                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.DefinizioneMinimiImpiantiTermici
+                    prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore
 
             End Select
 
@@ -275,15 +275,15 @@ Partial Public Class importaXMLv5
                 Case 0
                     prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Nuova_costruzione
                 Case 1
-                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Ampliamento
+                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Ampliamento_in_deroga
                 Case 2
-                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Ristrutturazione
+                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Ristrutturazione_edilizia
                 Case 3
-                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Sostituzione_Impianto
+                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Riqualificazione_energetica
                 Case 4
-                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Manutenzione_Generatore
+                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Altro
                 Case 5
-                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Relamping
+                    prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Riqualificazione_energetica
             End Select
 
             ' 'ZONE'
@@ -358,15 +358,15 @@ Partial Public Class importaXMLv5
                     'serve H
                     If centrale.serveH = True Then
                         For Each distribuzione As ImportatoreXMLV5.circuito In centrale.distribuzione
-                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.risc_hh Then
+                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.IDRONICO Then
 
-                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.StandardIdronico)
+                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
                                 If esisteSistemaImpiantoVentilazione = True Then
                                     sistemiImpiantisticiH.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
                                     sistemiImpiantisticiH.Aeraulico_TemperaturaImmissioneAria = 20.0
                                     trovatoI_Aer = True
                                 End If
-                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                 Dim controllaSeSistemaVentila As Boolean = False
 
                                 For i As Integer = 0 To centrale.distribuzione.Count - 1
@@ -374,7 +374,7 @@ Partial Public Class importaXMLv5
                                         For j = 0 To sistemiImpiantistici.Count - 1
                                             If sistemiImpiantistici(j).descrizione = centrale.descrizione Then
                                                 For Each zona As ImportatoreXMLV5.zona In zone
-                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then
+                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then
                                                         If sistemiImpiantistici(j).ventilazione.listaZone.Contains(zona.id) Then
                                                             controllaSeSistemaVentila = True
                                                             Exit For
@@ -389,7 +389,7 @@ Partial Public Class importaXMLv5
                                 Next
 
                                 If controllaSeSistemaVentila OrElse esisteSistemaImpiantoVentilazione Then
-                                    sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                    sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 Else
                                     sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
                                 End If
@@ -411,7 +411,7 @@ Partial Public Class importaXMLv5
                     'servew
                     If centrale.serveW = True Then
                         For Each distribuzione As ImportatoreXMLV5.circuito In centrale.distribuzione
-                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.Anello_acs Then
+                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ACS Then
 
                                 sistemiImpiantisticiW = New cl_SistemaImpiantistico_W()
 
@@ -432,15 +432,15 @@ Partial Public Class importaXMLv5
                     If centrale.serveC = True Then
 
                         For Each distribuzione As ImportatoreXMLV5.circuito In centrale.distribuzione
-                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.risc_hh Then
+                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.IDRONICO Then
 
-                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.StandardIdronico)
+                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
                                 If esisteSistemaImpiantoVentilazione Then
                                     sistemiImpiantisticiC.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
                                     sistemiImpiantisticiC.Aeraulico_TemperaturaImmissioneAria = 26.0
                                     trovatoI_Aer = True
                                 End If
-                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                 Dim controllaSeSistemaVentila As Boolean = False
 
                                 For i As Integer = 0 To centrale.distribuzione.Count - 1
@@ -448,7 +448,7 @@ Partial Public Class importaXMLv5
                                         For j = 0 To sistemiImpiantistici.Count - 1
                                             If sistemiImpiantistici(j).descrizione = centrale.descrizione Then
                                                 For Each zona As ImportatoreXMLV5.zona In zone
-                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then
+                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then
 
                                                         If sistemiImpiantistici(j).ventilazione.listaZone.Contains(zona.id) Then
                                                             controllaSeSistemaVentila = True
@@ -464,7 +464,7 @@ Partial Public Class importaXMLv5
                                 Next
 
                                 If controllaSeSistemaVentila OrElse esisteSistemaImpiantoVentilazione Then
-                                    sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                    sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 Else
                                     sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
                                 End If
@@ -492,21 +492,21 @@ Partial Public Class importaXMLv5
                 ' still points to the previous one, so the generators and storage below are
                 ' attached to that one.
                 If centrale.serveH = True AndAlso centrale.serveW = True Then
-                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc_ACS)
+                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW)
 
                     'recupera il sistema impiantistico solo se non è stato appena creato 
                     If IsNothing(sistemiImpiantisticiH) Then
 
 
                         For Each distribuzione As ImportatoreXMLV5.circuito In centrale.distribuzione
-                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.risc_hh Then
-                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.StandardIdronico)
+                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.IDRONICO Then
+                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
                                 If esisteSistemaImpiantoVentilazione Then
                                     sistemiImpiantisticiH.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
                                     sistemiImpiantisticiH.Aeraulico_TemperaturaImmissioneAria = 20.0
                                     trovatoI_Aer = True
                                 End If
-                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                 ' A ventilation circuit becomes AereoIdronico when the centrale
                                 ' has a UTA, or when the plant system whose description equals the
                                 ' centrale's lists an aeraulic zone among its ventilation zones.
@@ -519,7 +519,7 @@ Partial Public Class importaXMLv5
                                         For j = 0 To sistemiImpiantistici.Count - 1
                                             If sistemiImpiantistici(j).descrizione = centrale.descrizione Then
                                                 For Each zona As ImportatoreXMLV5.zona In zone
-                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then
+                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then
 
                                                         If sistemiImpiantistici(j).ventilazione.listaZone.Contains(zona.id) Then
                                                             controllaSeSistemaVentila = True
@@ -535,7 +535,7 @@ Partial Public Class importaXMLv5
                                 Next
 
                                 If controllaSeSistemaVentila OrElse esisteSistemaImpiantoVentilazione Then
-                                    sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                    sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 Else
                                     sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
                                 End If
@@ -579,19 +579,19 @@ Partial Public Class importaXMLv5
                     centraliCreate += 1
 
                 ElseIf centrale.serveC = True Then
-                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raff)
+                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
                     ' Cooling systems follow the same rules as heating. Mixed air-water cooling
                     ' gets supply air at 26, pure aeraulic cooling 16.
                     If IsNothing(sistemiImpiantisticiC) Then
                         For Each distribuzione As ImportatoreXMLV5.circuito In centrale.distribuzione
-                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.risc_hh Then
-                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.StandardIdronico)
+                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.IDRONICO Then
+                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
                                 If esisteSistemaImpiantoVentilazione Then
                                     sistemiImpiantisticiC.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
                                     sistemiImpiantisticiC.Aeraulico_TemperaturaImmissioneAria = 26.0
                                     trovatoI_Aer = True
                                 End If
-                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                 Dim controllaSeSistemaVentila As Boolean = False
 
                                 For i As Integer = 0 To centrale.distribuzione.Count - 1
@@ -599,7 +599,7 @@ Partial Public Class importaXMLv5
                                         For j = 0 To sistemiImpiantistici.Count - 1
                                             If sistemiImpiantistici(j).descrizione = centrale.descrizione Then
                                                 For Each zona As ImportatoreXMLV5.zona In zone
-                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then
+                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then
 
                                                         If sistemiImpiantistici(j).ventilazione.listaZone.Contains(zona.id) Then
                                                             controllaSeSistemaVentila = True
@@ -615,7 +615,7 @@ Partial Public Class importaXMLv5
                                 Next
 
                                 If controllaSeSistemaVentila OrElse esisteSistemaImpiantoVentilazione Then
-                                    sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                    sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 Else
                                     sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
                                 End If
@@ -637,19 +637,19 @@ Partial Public Class importaXMLv5
                     GUID_son_COLLEGATE_a_ZONE_nome.Add(centraleTermica.GUID, centrale.listaZoneC.ToList)
                     centraliCreate += 1
                 ElseIf centrale.serveH = True Then
-                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc)
+                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     If IsNothing(sistemiImpiantisticiH) Then
                         For Each distribuzione As ImportatoreXMLV5.circuito In centrale.distribuzione
-                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.risc_hh Then
+                            If distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.IDRONICO Then
 
-                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.StandardIdronico)
+                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico)
 
                                 If esisteSistemaImpiantoVentilazione Then
                                     sistemiImpiantisticiH.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
                                     sistemiImpiantisticiH.Aeraulico_TemperaturaImmissioneAria = 20.0
                                     trovatoI_Aer = True
                                 End If
-                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                            ElseIf distribuzione.tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                 Dim controllaSeSistemaVentila As Boolean = False
 
                                 For i As Integer = 0 To centrale.distribuzione.Count - 1
@@ -657,7 +657,7 @@ Partial Public Class importaXMLv5
                                         For j = 0 To sistemiImpiantistici.Count - 1
                                             If sistemiImpiantistici(j).descrizione = centrale.descrizione Then
                                                 For Each zona As ImportatoreXMLV5.zona In zone
-                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then
+                                                    If zona.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then
 
                                                         If sistemiImpiantistici(j).ventilazione.listaZone.Contains(zona.id) Then
                                                             controllaSeSistemaVentila = True
@@ -673,7 +673,7 @@ Partial Public Class importaXMLv5
                                 Next
 
                                 If controllaSeSistemaVentila OrElse esisteSistemaImpiantoVentilazione Then
-                                    sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                    sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 Else
                                     sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico)
                                 End If
@@ -695,7 +695,7 @@ Partial Public Class importaXMLv5
                     GUID_son_COLLEGATE_a_ZONE_nome.Add(centraleTermica.GUID, centrale.listaZoneH.ToList)
                     centraliCreate += 1
                 ElseIf centrale.serveW = True Then
-                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS)
+                    centraleTermica = New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
 
                     If IsNothing(sistemiImpiantisticiW) Then
                         sistemiImpiantisticiW = New cl_SistemaImpiantistico_W()
@@ -734,7 +734,7 @@ Partial Public Class importaXMLv5
                         ' A new UTA serves cooling when the centrale serves cooling, heating
                         ' otherwise. IIf returns Object, hence the CInt. Only the first uta entry
                         ' of the XML is read.
-                        Dim uta As New cl_UTA(CInt(IIf(centrale.serveC, cl_UTA.E_SERVIZIO_UTA.UTA_Raffrescamento, cl_UTA.E_SERVIZIO_UTA.UTA_riscaldamento)))
+                        Dim uta As New cl_UTA(CInt(IIf(centrale.serveC, cl_UTA.E_SERVIZIO_UTA.C, cl_UTA.E_SERVIZIO_UTA.H)))
 
                         uta.Nome = centrale.uta(0).descrizione
                         uta.boolRecuperoCalore = centrale.uta(0).recuperatore
@@ -748,7 +748,7 @@ Partial Public Class importaXMLv5
                         ' heating system.
                         If centrale.serveH = True Then
                             If trovatoI_Aer Then
-                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 sistemiImpiantisticiH.Nome = "Sistema impiantistico Risc 2"
                                 sistemiImpiantisticiH.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
 
@@ -766,7 +766,7 @@ Partial Public Class importaXMLv5
                         ' with the centrale's cooling system GUID.
                         If centrale.serveC = True Then
                             If trovatoI_Aer Then
-                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 sistemiImpiantisticiC.Nome = "Sistema impiantistico Raff 2"
                                 sistemiImpiantisticiC.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
 
@@ -788,15 +788,15 @@ Partial Public Class importaXMLv5
 
                         ' A reused UTA that so far served one season is widened to both when this
                         ' centrale serves the other. A UTA already serving both is left as it is.
-                        If Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.UTA_riscaldamento AndAlso centrale.serveC = True Then
-                            Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.UTA_Riscaldamento_Raffrescamento
+                        If Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.H AndAlso centrale.serveC = True Then
+                            Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.HC
                         End If
-                        If Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.UTA_Raffrescamento AndAlso centrale.serveH = True Then
-                            Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.UTA_Riscaldamento_Raffrescamento
+                        If Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.C AndAlso centrale.serveH = True Then
+                            Edificio.UTA(indexUTA).Servizio = cl_UTA.E_SERVIZIO_UTA.HC
                         End If
                         If centrale.serveH = True Then
                             If trovatoI_Aer = True Then
-                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                sistemiImpiantisticiH = New cl_SistemaImpiantistico_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 sistemiImpiantisticiH.Nome = "Sistema impiantistico Risc 2"
                                 sistemiImpiantisticiH.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
 
@@ -812,7 +812,7 @@ Partial Public Class importaXMLv5
                         End If
                         If centrale.serveC = True Then
                             If trovatoI_Aer = True Then
-                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico)
+                                sistemiImpiantisticiC = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto)
                                 sistemiImpiantisticiC.Nome = "Sistema impiantistico Raff 2"
                                 sistemiImpiantisticiC.Aeraulico_bool_ImpiantoMistoAriaAcqua = True
 
@@ -870,7 +870,7 @@ Partial Public Class importaXMLv5
                                 generatoreBiomassa.AnnoInstallazione = generatore.annoInstallazione
 
 
-                                generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+                                generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 generatoreTemp.NomeGeneratore = generatoreBiomassa.NomeGeneratore
                                 generatoreTemp.Priorita = 1
                                 generatoreTemp.boolAlternato = False
@@ -892,7 +892,7 @@ Partial Public Class importaXMLv5
                                 generatoreGas.CodiceCatastoRegionaleImpiantiTermici = generatore.codiceCatasto
                                 generatoreGas.AnnoInstallazione = generatore.annoInstallazione
 
-                                generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia
+                                generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                 generatoreTemp.NomeGeneratore = generatoreGas.NomeGeneratore
                                 generatoreTemp.Priorita = 1
                                 generatoreTemp.boolAlternato = False
@@ -903,7 +903,7 @@ Partial Public Class importaXMLv5
                                 generatoreTipoCalcoNormale += 1
                             End If
                         Case Not IsNothing(generatore.macchinaFrigorifera)
-                            Dim generatorePDCRaf As New clPompaDiCalore(folderTemp, centraleTermica.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc, centraleTermica.Servizio)
+                            Dim generatorePDCRaf As New clPompaDiCalore(folderTemp, centraleTermica.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, centraleTermica.Servizio)
 
                             ' Codes 0 and 1 set on/off or inverter packaged units. Code 2 marks an
                             ' endothermic unit without setting an operating mode. Codes 3 and 4
@@ -911,28 +911,28 @@ Partial Public Class importaXMLv5
                             ' type and category at their defaults.
                             Select Case generatore.macchinaFrigorifera.tipologia
                                 Case 0 'Elettrica/aria-aria monoblocco (condizionatori trasportab
-                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.StandardMonoCompressori
-                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Monoblocco
+                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.OnOff
+                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
 
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 Case 1 'pdc_aria_aria_monobloccoInverter
-                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Inverter
-                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Monoblocco
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc
+                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Modulante
+                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 Case 2 'pdc_monblocco_aria_acqua_ciclo_inverso
                                     generatorePDCRaf.boolEndotermico = True
 
-                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Monoblocco
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc
+                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 Case 3 'Elettrica/aria-aria trasportabile (condiz
-                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.StandardMonoCompressori
-                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Trasportabile
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_multisplit
+                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.OnOff
+                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                 Case 4 'pdc_aria_aria_trasportabileInverter
-                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Inverter
-                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Trasportabile
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_multisplit
+                                    generatorePDCRaf.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Modulante
+                                    generatorePDCRaf.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                             End Select
 
@@ -955,31 +955,31 @@ Partial Public Class importaXMLv5
                             generatoreTipoCalcoFrigorifero += 1
 
                         Case Not IsNothing(generatore.pompaDiCalore)
-                            Dim generatorePDC = New clPompaDiCalore(folderTemp, centraleTermica.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc, centraleTermica.Servizio)
+                            Dim generatorePDC = New clPompaDiCalore(folderTemp, centraleTermica.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, centraleTermica.Servizio)
                             Select Case generatore.pompaDiCalore.tipologia
                                 Case 0 'pdc_monobloccoOn/Off
-                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.StandardMonoCompressori
-                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Monoblocco
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc
+                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.OnOff
+                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 Case 1 'pdc_monobloccoInverter
-                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Inverter
-                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Monoblocco
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc
+                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Modulante
+                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                 Case 2 'ciclo_inverso
                                     generatorePDC.boolEndotermico = True
-                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Monoblocco
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc
+                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                 Case 3 'pdc_trasportabileOn/Off
-                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.StandardMonoCompressori
-                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Trasportabile
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_multisplit
+                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.OnOff
+                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                                 Case 4 'pdc_trasportabileInverter
-                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Inverter
-                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Trasportabile
-                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_multisplit
+                                    generatorePDC.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.Modulante
+                                    generatorePDC.TipoPompa = clPompaDiCalore.E_TipoPompa.Compressione
+                                    generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                             End Select
 
@@ -989,11 +989,11 @@ Partial Public Class importaXMLv5
                                 Case 0 ' aria
                                     generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.aria
                                 Case 1
-                                    generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.acqua_superficiale
+                                    generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                                 Case 2
-                                    generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Acqua_sotterranea
+                                    generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                                 Case 3
-                                    generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.suolo_orizzontale
+                                    generatorePDC.FonteEnergia = clPompaDiCalore.E_FonteEnergia.TerrenoPerturbato
                             End Select
 
                             ' The first hot-sink temperature goes to DHW only when the centrale
@@ -1050,7 +1050,7 @@ Partial Public Class importaXMLv5
                             generatoreCogeneratore.CodiceCatastoRegionaleImpiantiTermici = generatore.codiceCatasto
                             generatoreCogeneratore.AnnoInstallazione = generatore.annoInstallazione
 
-                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                             generatoreTemp.NomeGeneratore = generatoreCogeneratore.NomeGeneratore
                             generatoreTemp.Priorita = 1
                             generatoreTemp.boolAlternato = False
@@ -1116,7 +1116,7 @@ Partial Public Class importaXMLv5
                             generatoreElet.CodiceCatastoRegionaleImpiantiTermici = generatore.codiceCatasto
                             generatoreElet.AnnoInstallazione = generatore.annoInstallazione
 
-                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricoSpecifico
+                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                             generatoreTemp.NomeGeneratore = generatoreElet.NomeGeneratore
                             generatoreTemp.Priorita = 1
                             generatoreTemp.boolAlternato = False
@@ -1138,7 +1138,7 @@ Partial Public Class importaXMLv5
                             generatoreElettrico.CodiceCatastoRegionaleImpiantiTermici = generatore.codiceCatasto
                             generatoreElettrico.AnnoInstallazione = generatore.annoInstallazione
 
-                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricoSpecifico
+                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                             generatoreTemp.NomeGeneratore = generatoreElettrico.NomeGeneratore
                             generatoreTemp.Priorita = 1
                             generatoreTemp.boolAlternato = False
@@ -1157,7 +1157,7 @@ Partial Public Class importaXMLv5
                             generatoreTermoElet.CodiceCatastoRegionaleImpiantiTermici = generatore.codiceCatasto
                             generatoreTermoElet.AnnoInstallazione = generatore.annoInstallazione
 
-                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricoSpecifico
+                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                             generatoreTemp.NomeGeneratore = generatoreTermoElet.NomeGeneratore
                             generatoreTemp.Priorita = 1
                             generatoreTemp.boolAlternato = False
@@ -1170,7 +1170,7 @@ Partial Public Class importaXMLv5
                         Case Not IsNothing(generatore.scaldaacquaGas)
                             ' Gas water heaters are always created with DHW service, whatever
                             ' service their centrale has.
-                            Dim generatoreGas As New clGeneratore_Gas_CombustibileFossile(folderTemp, centraleTermica.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS, 2000)
+                            Dim generatoreGas As New clGeneratore_Gas_CombustibileFossile(folderTemp, centraleTermica.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, 2000)
                             generatoreGas.NomeGeneratore = generatore.descrizione
 
                             generatoreGas.Fi_gn_Pn = generatore.potenzaNominale
@@ -1182,7 +1182,7 @@ Partial Public Class importaXMLv5
                             generatoreGas.CodiceCatastoRegionaleImpiantiTermici = generatore.codiceCatasto
                             generatoreGas.AnnoInstallazione = generatore.annoInstallazione
 
-                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia
+                            generatoreTemp.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             generatoreTemp.NomeGeneratore = generatoreGas.NomeGeneratore
                             generatoreTemp.Priorita = 1
                             generatoreTemp.boolAlternato = False
@@ -1212,11 +1212,11 @@ Partial Public Class importaXMLv5
                         ' location.
                         Select Case accumuloIMPORTATORE.ubicazione
                             Case 0
-                                accumuloTEMP.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.esterni_non_ventilati
+                                accumuloTEMP.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Esterno
                             Case 1
-                                accumuloTEMP.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.interni
+                                accumuloTEMP.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Ambiente_Climatizzato
                             Case 2
-                                accumuloTEMP.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.esterni_ventilati
+                                accumuloTEMP.Ubicazione_2013 = cl_Accumulo.E_UBICAZIONE.Esterno
                         End Select
 
                         accumuloTEMP.Teta_s = accumuloIMPORTATORE.temperaturaMedia
@@ -1224,21 +1224,21 @@ Partial Public Class importaXMLv5
                         'ASSOCIO EVENTUALMENTE IL BOILER SOLARE
                         If IsNothing(centrale.solareTermico) = False AndAlso centrale.solareTermico.volumeAccumulo = accumuloIMPORTATORE.volume Then
                             If centrale.solareTermico.serveH = True AndAlso centrale.solareTermico.serveW = True Then
-                                accumuloTEMP.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc_ACS
+                                accumuloTEMP.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             Else
                                 If centrale.solareTermico.serveH = True Then
-                                    accumuloTEMP.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Risc
+                                    accumuloTEMP.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                                 Else
-                                    accumuloTEMP.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                    accumuloTEMP.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                                 End If
                             End If
 
                             accumuloTEMP.boolUtilizzatoDaSistemaSolareTermico_2013 = True
                             verificaAccumuloSolare = accumuloIMPORTATORE
                             guidAccumuloSolare = accumuloTEMP.GUID
-                            accumuloTEMP.Tipo = cl_Accumulo.E_TIPO.AccumuloSolare
+                            accumuloTEMP.Tipo = cl_Accumulo.E_TIPO.SolareTermico
                         Else
-                            accumuloTEMP.Tipo = cl_Accumulo.E_TIPO.AccumuloStandard
+                            accumuloTEMP.Tipo = cl_Accumulo.E_TIPO.STANDARD
                         End If
 
                         ' The storage takes the system GUID of each service the centrale provides,
@@ -1392,7 +1392,7 @@ Partial Public Class importaXMLv5
                         ' When a solar storage was matched, its location is fixed as outdoor
                         ' non-ventilated, and Vnom is the declared solar volume, which equals the
                         ' matched storage volume.
-                        clSolareSoletermico.Acc_cmbUbicazioneAccumulo = cl_Accumulo.E_UBICAZIONE.esterni_non_ventilati
+                        clSolareSoletermico.Acc_cmbUbicazioneAccumulo = cl_Accumulo.E_UBICAZIONE.Esterno
                         clSolareSoletermico.Acc_Vnom = centrale.solareTermico.volumeAccumulo
                         clSolareSoletermico.Acc_Kboll = verificaAccumuloSolare.dispersioneTermica
                         clSolareSoletermico.Acc_Tetas = verificaAccumuloSolare.temperaturaMedia
@@ -1569,7 +1569,7 @@ Partial Public Class importaXMLv5
             ' Only heating and cooling zones become thermal zones. The description is the
             ' identity: a later zone with the same description is skipped together with its rooms.
             For Each zona1 As ImportatoreXMLV5.zona In locali
-                If zona1.tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.zona_risc AndAlso zona1.tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.zona_raff Then Continue For
+                If zona1.tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.HEATING AndAlso zona1.tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.COOLING Then Continue For
                 If elencoZoneScritte.Contains(zona1.descrizione) = True Then Continue For
 
 
@@ -1586,16 +1586,16 @@ Partial Public Class importaXMLv5
                 End If
                 ' A class below 0, from an XML value of 0 or a missing one, falls back to E.
                 ' Sub-classes are set only for E, E1 and E2; others keep their default.
-                If zonaTermica.Classificazione < 0 Then zonaTermica.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E
+                If zonaTermica.Classificazione < 0 Then zonaTermica.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
                 Select Case zonaTermica.Classificazione
-                    Case clProgetto.E_CLASSIFICAZIONE.E
-                        zonaTermica.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.E1
+                    Case clProgetto.E_CLASSIFICAZIONE.E_1_1
+                        zonaTermica.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Edifici_residenziali
 
-                    Case clProgetto.E_CLASSIFICAZIONE.E1
-                        zonaTermica.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.E1_Casecontinue
+                    Case clProgetto.E_CLASSIFICAZIONE.E_1_1
+                        zonaTermica.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Edifici_residenziali
 
-                    Case clProgetto.E_CLASSIFICAZIONE.E2
-                        zonaTermica.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.E1_Casesparse
+                    Case clProgetto.E_CLASSIFICAZIONE.E_2
+                        zonaTermica.SubClassificazione = Archivi.clProgetto.E_SUBCLASSIFICAZIONE.E_1_1_Edifici_residenziali
 
                 End Select
 
@@ -1747,51 +1747,51 @@ Partial Public Class importaXMLv5
                                 Select Case zona1.emissione.tipoEmettitore
 
                                     Case 0 'radiatore_H
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.corpo_scaldante_tradievlarix
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
                                     Case 1 'radiatore_hh
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.bassaTemperatura
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
                                     Case 2 'radiatore_hh
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.pannello_radiante
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
                                     Case 3 'pannello_radiante
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiante_a_soffitto_o_parete
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto
                                     Case 6 'aerotermo_elettrico_acqua
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.aerotermo_elettrico_GAS
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
                                     Case 7 'aerotermo_elettrico_aria
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.aerotermo_Elettrico_Aria
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto
                                     Case 8 'termoconverttore_elettrico_aria
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.convettore
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
                                     Case 9 'termoconverttore_gas_aria
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.termoventilatore_a_condensazione
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
                                     Case 10 'termoconverttore_gas_aria
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatore_a_50_C
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
                                     Case 11 'Generatore elettrico
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatore_elettrici
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_elettrico_a_pannello_parete
                                 End Select
                             Else
                                 zonaTermica.Ramificazioni_H.Last.LocaliHMinore4m = False
                                 Select Case zona1.emissione.tipoEmettitore
                                     Case 0 'radiatore_H
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.pavimentoRISC
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                                     Case 1 'radiatore_hh
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.soffitto_RISC
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato
                                     Case 2 'radiatore_hh
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.parete_RISC
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato
                                     Case 4 'pannello_radiante
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.aereo_convettivo
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                                     Case 5 'radiante_a_soffitto_o_parete
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.corpo_scaldante_tradievlarix
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                                     Case 6 'aerotermo_elettrico_acqua
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.aerotermo
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                                     Case 7 'aerotermo_elettrico_aria
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoconvettore_Gas
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                                     Case 8 'termoventilatore
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoventilatore
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilate
                                     Case 11 'elettricoSpecifico
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoconvettore_elettrici
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Riscaldatori_ad_infrarossi
                                     Case 12 'elettricoSpecifico
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.soffiante
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilate
                                     Case 13
-                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoconvettore_Gas
+                                        zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                                 End Select
                             End If
 
@@ -1856,19 +1856,19 @@ Partial Public Class importaXMLv5
                             Dim uta_local = Edificio.UTA.Find(centrale_local.GUID_UTA)
                             If Not IsNothing(uta_local) Then
                                 If centrale_local.Serve_H AndAlso uta_local.Serve_H Then
-                                    zonaTermica.InizializzaRamificazioni_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico, uta_local.GUID_SI_H, Not lunghezzaRAMIFICAZIONI_H = 0)
+                                    zonaTermica.InizializzaRamificazioni_H(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto, uta_local.GUID_SI_H, Not lunghezzaRAMIFICAZIONI_H = 0)
                                     lunghezzaRAMIFICAZIONI_H += 1
                                     If isTL90_Export_XML = True Then
                                         zonaTermica.Ramificazioni_H.Last.boolAttiva_2013 = cent_GUID.Value.Contains(zona1.id) ' 12/05/2017  controlla le modifiche l'operatore non potrà modificare la zona
                                     Else
                                         zonaTermica.Ramificazioni_H.Last.boolAttiva_2013 = cent_GUID.Value.Contains(zona1.locali(0).idZonaH(0)) ' 12/05/2017  controlla le modifiche l'operatore non potrà modificare la zona
                                     End If
-                                    zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatore_elettrici
-                                    zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.bocchette_aria_calda
+                                    zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_elettrico_a_pannello_parete
+                                    zonaTermica.Ramificazioni_H.Last.enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Bocchette_in_sistemi_ad_aria_calda_2013
                                 End If
 
                                 If centrale_local.Serve_C AndAlso uta_local.Serve_C Then
-                                    zonaTermica.InizializzaRamificazioni_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AereoIdronico, uta_local.GUID_SI_C, Not lunghezzaRAMIFICAZIONI_C = 0)
+                                    zonaTermica.InizializzaRamificazioni_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Misto, uta_local.GUID_SI_C, Not lunghezzaRAMIFICAZIONI_C = 0)
                                     lunghezzaRAMIFICAZIONI_C += 1
 
                                     If isTL90_Export_XML = True Then
@@ -1876,7 +1876,7 @@ Partial Public Class importaXMLv5
                                     Else
                                         zonaTermica.Ramificazioni_C.Last.boolAttiva_2013 = cent_GUID.Value.Contains(zona1.locali(0).idZonaC(0)) ' 12/05/2017  controlla le modifiche l'operatore non potrà modificare la zona
                                     End If
-                                    zonaTermica.Ramificazioni_C.Last.cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.radiante
+                                    zonaTermica.Ramificazioni_C.Last.cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Pannelli_isolati_annegati_a_pavimento
                                 End If
                             End If
                         End If
@@ -1890,7 +1890,7 @@ Partial Public Class importaXMLv5
 
                         For Each locale As ImportatoreXMLV5.zona In zone
 
-                            If ((isTL90_Export_XML = True AndAlso locale.descrizione = zona1.descrizione) OrElse (isTL90_Export_XML = False AndAlso locale.id = zona1.locali(0).idZonaH(0))) AndAlso locale.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_risc Then
+                            If ((isTL90_Export_XML = True AndAlso locale.descrizione = zona1.descrizione) OrElse (isTL90_Export_XML = False AndAlso locale.id = zona1.locali(0).idZonaH(0))) AndAlso locale.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.HEATING Then
                                 Dim trovato_centrale As Boolean = False
                                 'Non ci sarebbe bisogna di controllare -1 dovrebbe esserci comunque la centrale
                                 If 1 > -1 Then
@@ -1933,7 +1933,7 @@ Partial Public Class importaXMLv5
                     For indexsistemaW As Integer = 0 To Edificio.SistemiImpiantistici_W.Count - 1
                         For Each locale As ImportatoreXMLV5.zona In zone
 
-                            If ((isTL90_Export_XML = True AndAlso locale.descrizione = zona1.descrizione) OrElse (isTL90_Export_XML = False AndAlso locale.id = CStr(zona1.locali(0).idZonaW(0)))) AndAlso locale.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_ACS Then
+                            If ((isTL90_Export_XML = True AndAlso locale.descrizione = zona1.descrizione) OrElse (isTL90_Export_XML = False AndAlso locale.id = CStr(zona1.locali(0).idZonaW(0)))) AndAlso locale.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.ACS Then
                                 Dim trovato_centrale As Boolean = False
 
                                 If 1 > -1 Then
@@ -1976,7 +1976,7 @@ Partial Public Class importaXMLv5
                     For indexsistemaC As Integer = 0 To Edificio.SistemiImpiantistici_C.Count - 1
 
                         For Each locale As ImportatoreXMLV5.zona In zone
-                            If ((isTL90_Export_XML = True AndAlso locale.descrizione = zona1.descrizione) OrElse (isTL90_Export_XML = False AndAlso locale.id = zona1.locali(0).idZonaC(0))) AndAlso locale.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.zona_raff Then
+                            If ((isTL90_Export_XML = True AndAlso locale.descrizione = zona1.descrizione) OrElse (isTL90_Export_XML = False AndAlso locale.id = zona1.locali(0).idZonaC(0))) AndAlso locale.tipoZona = ImportatoreXMLV5.zona.e_tipo_zona.COOLING Then
                                 Dim trovato_centrale As Boolean = False
 
                                 If 1 > -1 Then
@@ -2026,25 +2026,25 @@ Partial Public Class importaXMLv5
                             Select Case distribuzioneH.emissione.tipoEmettitore
 
                                 Case 0 'radiatore_hh
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.corpo_scaldante_tradievlarix
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
                                 Case 1 'radiatore_h
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.bassaTemperatura
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
                                 Case 2 'radiatore_HT
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.pannello_radiante
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_pavimento_2013
                                 Case 3 'pannello_radiante
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiante_a_soffitto_o_parete
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_annegati_a_soffitto
                                 Case 6 'aerotermo_elettrico_acqua
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.aerotermo_elettrico_GAS
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Ventilconvettori
                                 Case 7 'aerotermo_elettrico_aria
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.aerotermo_Elettrico_Aria
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Bocchette_in_sistemi_ad_aria_calda_Diretto
                                 Case 8 'termoconverttore_elettrico_aria
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.convettore
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
                                 Case 9 'termoconverttore_gas_aria
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.termoventilatore_a_condensazione
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Termoconvettori
                                 Case 10 'termoconverttore_gas_aria
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatore_a_50_C
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
                                 Case 11 'Generatore elettrico
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.radiatore_elettrici
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Sistemi_Radianti_elettrico_a_pannello_parete
                             End Select
 
 
@@ -2052,27 +2052,27 @@ Partial Public Class importaXMLv5
                             zonaTermica.Ramificazioni_H(0).LocaliHMinore4m = False
                             Select Case distribuzioneH.emissione.tipoEmettitore
                                 Case 0 'radiatore_H
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.pavimentoRISC
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_a_pavimento_annegati
                                 Case 1 'radiatore_hh
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.soffitto_RISC
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato
                                 Case 2 'radiatore_hh
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.parete_RISC
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato
                                 Case 4 'pannello_radiante
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.aereo_convettivo
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                                 Case 5 'radiante_a_soffitto_o_parete
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.corpo_scaldante_tradievlarix
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
                                 Case 6 'aerotermo_elettrico_acqua
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.aerotermo
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Aerotermi_ad_acqua
                                 Case 7 'aerotermo_elettrico_aria
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoconvettore_Gas
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                                 Case 8 'termoventilatore
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoventilatore
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilate
                                 Case 11 'elettricoSpecifico
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoconvettore_elettrici
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Riscaldatori_ad_infrarossi
                                 Case 12 'elettricoSpecifico
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.soffiante
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Unita_riscaldanti_ventilate
                                 Case 13
-                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.termoconvettore_Gas
+                                    zonaTermica.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Generatore_d_aria_calda_singolo_a_basamento_o_pensile
                             End Select
                         End If
                         zonaTermica.Ramificazioni_H(0).conoscoDato_Fi_des = True
@@ -2118,7 +2118,7 @@ Partial Public Class importaXMLv5
 
                         locale.boolIll_Assente = Not datiGenerali.illuminazione
                         For _i As Integer = 0 To zone.Count - 1
-                            If zone(_i).tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then Continue For
+                            If zone(_i).tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then Continue For
 
 
                             ' The aeraulic zone for this room is found as follows. Flagged files
@@ -2153,10 +2153,10 @@ Partial Public Class importaXMLv5
 
                                             For k As Integer = 0 To centrali.Item(p).distribuzione.Count - 1
 
-                                                If centrali.Item(p).distribuzione(k).tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                                                If centrali.Item(p).distribuzione(k).tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                                     trovatoAeraulico = True
                                                     Exit For
-                                                ElseIf centrali.Item(p).distribuzione(k).tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.risc_hh Then
+                                                ElseIf centrali.Item(p).distribuzione(k).tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.IDRONICO Then
 
                                                     If Not IsNothing(centrali.Item(p).uta) AndAlso centrali.Item(p).uta.Count > 0 Then
                                                         trovatoAeraulico = True
@@ -2176,9 +2176,9 @@ Partial Public Class importaXMLv5
                                     Next
 
                                     If trovatoAeraulico = True Then
-                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.sistema_ventilazione_meccanica_controllata
+                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
                                     Else
-                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.free_cooling_no_recupero
+                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_ibrida_meccanica_naturale
                                     End If
 
 
@@ -2190,11 +2190,11 @@ Partial Public Class importaXMLv5
                                     ' balanced by infiltration. No extraction gives constant
                                     ' supply.
                                     If Not zone(_i).ventilazione.portataImmissione = Nothing AndAlso zone(_i).ventilazione.portataEstrazione <> 0 Then
-                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.immissione_estrazione
+                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                                     ElseIf zone(_i).ventilazione.portataImmissione = Nothing AndAlso zone(_i).ventilazione.portataEstrazione <> 0 Then
-                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.es_compensata_da_infiltrazione
+                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                                     Else
-                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.es_da_immissione_costante
+                                        locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
                                     End If
 
 
@@ -2204,10 +2204,10 @@ Partial Public Class importaXMLv5
                                     ' cloned from service 0 once it is complete, so they carry the
                                     ' same flows and differ only in QualeServizio.
                                     locale.collVentilazione_Servizi(1) = locale.collVentilazione_Servizi(0).Clone
-                                    locale.collVentilazione_Servizi(1).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.SERVIZIO_RICIRCOLO
+                                    locale.collVentilazione_Servizi(1).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
 
                                     locale.collVentilazione_Servizi(2) = locale.collVentilazione_Servizi(0).Clone
-                                    locale.collVentilazione_Servizi(2).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.SERVIZIO_NON_RICIRCOLO
+                                    locale.collVentilazione_Servizi(2).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
 
                                     ' Zone permeability and exposure are overwritten by every room
                                     ' that finds an aeraulic zone, so the last such room decides.
@@ -2263,7 +2263,7 @@ Partial Public Class importaXMLv5
 
                     locale.boolIll_Assente = Not datiGenerali.illuminazione
                     For _i As Integer = 0 To zone.Count - 1
-                        If zone(_i).tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.zona_aeraul Then Continue For
+                        If zone(_i).tipoZona <> ImportatoreXMLV5.zona.e_tipo_zona.VENTILATION Then Continue For
 
 
                         If (zone(_i).id = "V_" + zona1.id.Substring(2, zona1.id.Length - 2) AndAlso isTL90_Export_XML = True) OrElse zone(_i).id = zona1.id AndAlso isTL90_Export_XML = False Then
@@ -2287,7 +2287,7 @@ Partial Public Class importaXMLv5
 
                                     For k As Integer = 0 To centrali.Item(p).distribuzione.Count - 1
 
-                                        If centrali.Item(p).distribuzione(k).tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.ventilaz_mist_Aria_Aqua Then
+                                        If centrali.Item(p).distribuzione(k).tipologia = ImportatoreXMLV5.circuito.e_tipo_circuito.AERAULICO Then
                                             If centrali.Item(p).listaZoneV.Contains(zone(_i).id) = True Then
 
                                                 trovatoAeraulico = True
@@ -2302,26 +2302,26 @@ Partial Public Class importaXMLv5
                                 Next
 
                                 If trovatoAeraulico = True Then
-                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.sistema_ventilazione_meccanica_controllata
+                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
                                 Else
-                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.free_cooling_no_recupero
+                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_ibrida_meccanica_naturale
                                 End If
 
 
                                 locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.cmbTipologiaDiffusore = 0
 
                                 If Not zone(_i).ventilazione.portataImmissione = Nothing AndAlso zone(_i).ventilazione.portataEstrazione <> 0 Then
-                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.immissione_estrazione
+                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                                 ElseIf zone(_i).ventilazione.portataImmissione = Nothing AndAlso zone(_i).ventilazione.portataEstrazione <> 0 Then
-                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.es_compensata_da_infiltrazione
+                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                                 Else
-                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.es_da_immissione_costante
+                                    locale.collVentilazione_Servizi(0).PortataDiretta.PortataMeccanica.enumFunzionamentoVentilatori = clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
                                 End If
                                 locale.collVentilazione_Servizi(1) = locale.collVentilazione_Servizi(0).Clone
-                                locale.collVentilazione_Servizi(1).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.SERVIZIO_RICIRCOLO
+                                locale.collVentilazione_Servizi(1).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
 
                                 locale.collVentilazione_Servizi(2) = locale.collVentilazione_Servizi(0).Clone
-                                locale.collVentilazione_Servizi(2).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.SERVIZIO_NON_RICIRCOLO
+                                locale.collVentilazione_Servizi(2).QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione
 
                                 zonaTermica.cmbPermeabilitaInvolucro_2013 = zone(_i).ventilazione.permeabilitaInvolucro
                                 zonaTermica.cmbEsposizione_2013 = zone(_i).ventilazione.facciateEsposte
@@ -2364,22 +2364,22 @@ Partial Public Class importaXMLv5
                 ' NON_riscaldata becomes a normal zone or a ventilated greenhouse, using the btr
                 ' from the XML. Every other type becomes a real element with its own class and
                 ' winter and summer temperatures.
-                If zonaNR1.tipo = ImportatoreXMLV5.zonaNonRiscaldata.e_tipoZonaNonRiscaldata.NON_riscaldata Then
+                If zonaNR1.tipo = ImportatoreXMLV5.zonaNonRiscaldata.e_tipoZonaNonRiscaldata.NON_CLIMATIZZATA Then
                     If zonaNR1.serra = True Then
-                        zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Serra_Ventilata
+                        zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.SERRA_SOLARE
                     Else
-                        zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Normale
+                        zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA
                     End If
 
                     zonaConfinante.Btr_x_input = zonaNR1.btr
 
                 Else
-                    zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ElementoReale
+                    zonaConfinante.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE
 
 
                     ' The same 1-based to 0-based shift applies, with E as the fallback.
                     zonaConfinante.Classificazione = CInt(zonaNR1.classificazioneDPR412) - 1
-                    If zonaConfinante.Classificazione < 0 Then zonaConfinante.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E
+                    If zonaConfinante.Classificazione < 0 Then zonaConfinante.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
 
                     zonaConfinante.T_risc = zonaNR1.Tinv
                     zonaConfinante.T_raff = zonaNR1.Test
@@ -2440,14 +2440,14 @@ Partial Public Class importaXMLv5
                         Case 0
                             opacaTemp.Tipo = "Parete"
                             opacaTemp.Disposizione = "Verticale"
-                            opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale
+                            opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
                             progressivoOpache(0) += 1
                             opacaTemp.Codice = "PAR" + progressivoOpache(0).ToString("000")
 
                         Case 1
                             opacaTemp.Tipo = "Pavimento"
                             opacaTemp.Disposizione = "Orizzontale"
-                            opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale
+                            opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
 
                             progressivoOpache(1) += 1
                             opacaTemp.Codice = "SOL" + progressivoOpache(1).ToString("000")
@@ -2458,10 +2458,10 @@ Partial Public Class importaXMLv5
                             ' inclined.
                             If opaca.inclinazione <> 0 Then
                                 opacaTemp.Disposizione = "Inclinata"
-                                opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Inclinata
+                                opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_INCLINATA
                             Else
                                 opacaTemp.Disposizione = "Orizzontale"
-                                opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Orizzontale
+                                opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE
                             End If
 
 
@@ -2472,7 +2472,7 @@ Partial Public Class importaXMLv5
 
                             opacaTemp.Tipo = "Porta"
                             opacaTemp.Disposizione = "Verticale"
-                            opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.Verticale
+                            opacaTemp.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_VERTICALE
                             progressivoOpache(3) += 1
                             opacaTemp.Codice = "POR" + progressivoOpache(3).ToString("000")
 
@@ -2778,12 +2778,12 @@ Partial Public Class importaXMLv5
                         finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
 
                     Case 1 'alluminio 
-                        finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.alluminio
+                        finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
                     Case 2 'Plastica 0.88 
-                        finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.acciaio
+                        finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
                         finestraIMP.primoTelaio.indexTipo = 1
                     Case 3 'acciaio
-                        finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.acciaio
+                        finestraIMP.primoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
                         finestraIMP.primoTelaio.indexTipo = 0
                     Case 4 'sconosciuto
                 End Select
@@ -2793,15 +2793,15 @@ Partial Public Class importaXMLv5
                     ' Glazing codes match the layer stack built for the glass; other codes keep
                     ' the default glazing type.
                     Case 0 '"doppio_camera_aria"
-                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_doppio_camera_aria
+                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
                     Case 1 '"tripla_lastra_aria"
-                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_tripla_lastra_aria
+                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                     Case 2 '"tripla_lastra_argon"
-                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_tripla_lastra_argon
+                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                     Case 3 '"quadrupla_lastra_aria"
-                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_quadrupla_lastra_aria
+                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                     Case 4 '"quadrupla_lastra_argon"
-                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_quadrupla_lastra_argon
+                        finestraIMP.primoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                 End Select
 
 
@@ -2836,12 +2836,12 @@ Partial Public Class importaXMLv5
                             finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
 
                         Case 1 'alluminio 
-                            finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.alluminio
+                            finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
                         Case 2 'Plastica 0.88 
-                            finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.acciaio
+                            finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
                             finestraIMP.secondoTelaio.indexTipo = 1
                         Case 3 'acciaio
-                            finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.acciaio
+                            finestraIMP.secondoTelaio.indexMateriale = Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO
                             finestraIMP.secondoTelaio.indexTipo = 0
                         Case 4 'sconosciuto
                     End Select
@@ -2849,15 +2849,15 @@ Partial Public Class importaXMLv5
                     'MATERIALI VETRO
                     Select Case serramento.secondoInfisso.tipoVetro
                         Case 0 '"doppio_camera_aria"
-                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_doppio_camera_aria
+                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
                         Case 1 '"tripla_lastra_aria"
-                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_tripla_lastra_aria
+                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                         Case 2 '"tripla_lastra_argon"
-                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_tripla_lastra_argon
+                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                         Case 3 '"quadrupla_lastra_aria"
-                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_quadrupla_lastra_aria
+                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                         Case 4 '"quadrupla_lastra_argon"
-                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.vetro_quadrupla_lastra_argon
+                            finestraIMP.secondoCoeffTrasmSolare.indexTipoVetro = Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                     End Select
 
                 End If
@@ -2912,7 +2912,7 @@ Partial Public Class importaXMLv5
                 End Select
                 ' Every imported bridge is marked as a known value, described by the CONOSCIUTO
                 ' enum.
-                pontetermiconuovo.RicavatoDa = Archivi.Globale.GetEnumDescription(Archivi.Elementi.PonteTermico.TIPO_CALCOLO.CONOSCIUTO)
+                pontetermiconuovo.RicavatoDa = Archivi.Globale.GetEnumDescription(Archivi.Elementi.PonteTermico.TIPO_CALCOLO.INPUT_DIRETTO)
 
                 pontetermiconuovo.DisperdeVerso = "Esterno"
                 pontetermiconuovo.PsiE = CSng(ponte.trasmittanzaLineare)

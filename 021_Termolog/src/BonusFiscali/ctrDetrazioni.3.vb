@@ -30,7 +30,7 @@ Partial Public Class ctrDetrazioni
         ' A scenario whose intervention type is Nessuno always counts as not calculated, so the
         ' prompt below is offered again.
         If (pScenarioCollettivo IsNot Nothing) Then
-            If (pScenarioCollettivo.TipoDiIntervento = Scenario.E_TIPO_REN.Nessuno) Then
+            If (pScenarioCollettivo.TipoDiIntervento = Scenario.E_TIPO_REN.NONASSEGNATO) Then
                 calcolato = False
             End If
         End If
@@ -433,7 +433,7 @@ Partial Public Class ctrDetrazioni
         ' For certification-only projects with no intervention, options belong to the linked
         ' project, so the dialog is not opened.
         If (prog.SoloCERTIFICAZIONE) Then
-            If (pScenarioCollettivo.TipoDiIntervento = Scenario.E_TIPO_REN.Nessuno) Then
+            If (pScenarioCollettivo.TipoDiIntervento = Scenario.E_TIPO_REN.NONASSEGNATO) Then
                 MsgBox("Puoi modificare le opzioni di verifica direttamente nel progetto. Torna nel file di progetto collegato, accedi al menù Verifica e scegli CONFIGURA LE VERIFICHE.", MsgBoxStyle.Exclamation, "Attenzione")
                 Exit Sub
             End If
@@ -635,7 +635,7 @@ Partial Public Class ctrDetrazioni
         ' checked on this call.
         If ControllaWarningMiTE() Then Return True
 
-        Return ControllaWarningMassimali(clSingoloBonus.E_TIPO_BONUS.SISMA)
+        Return ControllaWarningMassimali(clSingoloBonus.E_TIPO_BONUS.SISMABONUS)
 
 
     End Function

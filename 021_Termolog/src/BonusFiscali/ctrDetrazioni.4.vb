@@ -129,7 +129,7 @@ Partial Public Class ctrDetrazioni
         For Each scenario In Me.pScenari.OrderBy(Function(x) x.TipoDiIntervento)
 
             ' Scenarios with an undefined intervention type are never offered.
-            If scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.NonDefinito Then Continue For
+            If scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO Then Continue For
 
             Dim el As New clElementoCombo
             el.Text = scenario.Descrizione
@@ -343,7 +343,7 @@ Partial Public Class ctrDetrazioni
             ' Only central-plant replacements affect the plant flags.
             For i = 0 To scenario.Sostituzioni.Count - 1
 
-                If scenario.Sostituzioni(i).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SostituzioneCentrale Then
+                If scenario.Sostituzioni(i).Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
 
                     Dim solowebasto As Boolean = False
 
@@ -395,7 +395,7 @@ Partial Public Class ctrDetrazioni
                         ' This flag is reset for every generator of the new plant, so after the
                         ' loop it reflects only the generators checked after the last reset.
                         destinazione.SostituisceScaldaacquaconPDC = False
-                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGE Then
+                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then
                             .GeneratoreCOGE = True
                         End If
 
@@ -403,11 +403,11 @@ Partial Public Class ctrDetrazioni
                             .postTeleriscaldamento = True
                         End If
 
-                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa Then
+                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then
                             .postBiomassa = True
                         End If
 
-                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas_CombustibileFossile Then
+                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                             Dim g = CType(destinazione.generatori_XML(ig), clGeneratore_Gas_CombustibileFossile)
                             If g.EunGeneratoreACondensazione Then
                                 .postCondensazione = True
@@ -417,7 +417,7 @@ Partial Public Class ctrDetrazioni
 
                         End If
 
-                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompe_di_calore OrElse destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Aria_Acqua Then
+                        If destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse destinazione.generatori_XML(ig).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
                             ' A heat pump counts as the post-intervention system if it serves
                             ' heating or if the new plant is hybrid.
                             If destinazione.generatori_XML(ig).Serve_H OrElse destinazione.SistemaIbrido(False) Then

@@ -76,7 +76,7 @@ Namespace BonusFiscali
                 .Autonomo = IIf(.Condominio, Not ClGlobal.edificio.CENTRALIZZATO_Riscaldamento, True)
                 .AutonomoW = IIf(.Condominio, Not ClGlobal.edificio.CENTRALIZZATO_ACS, True)
 
-                .NuovaCostruzione = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione
+                .NuovaCostruzione = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                 .IRPEF = ClGlobal.prog.SoggettoIRPEF
                 .Strumentale = ClGlobal.prog.EdificioStrumentale
                 .ZonaAB = ClGlobal.prog.EdificioInCentroStorico OrElse ClGlobal.prog.EdificioInZonaCompletamento
@@ -127,19 +127,19 @@ Namespace BonusFiscali
                     cl.SostituisceScaldaacquaconPDC = False
                     For i As Integer = 0 To cl.generatori_XML.Count - 1
                         If Not cl.generatori_XML(i).OggettoIntervento Then Continue For
-                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore Then .GeneratoreCOGE = True
+                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE Then .GeneratoreCOGE = True
                         If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento Then .postTeleriscaldamento = True
-                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.StufaCamino Then .postBiomassa = True
+                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA Then .postBiomassa = True
 
-                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaGas Then
+                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then
                             If CType(cl.generatori_XML(i), clGeneratore_Gas_CombustibileFossile).EunGeneratoreACondensazione Then
                                 .postCondensazione = True
                                 If CType(cl.generatori_XML(i), clGeneratore_Gas_CombustibileFossile).EunGeneratoreAdAriaCalda Then .postCondensazioneAria = True
                             End If
                         End If
 
-                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreACondensazione_H2O OrElse
-                                cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaACalore_H2O Then
+                        If cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE OrElse
+                                cl.generatori_XML(i).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                             If cl.generatori_XML(i).Serve_H OrElse cl.SistemaIbrido(True) Then .postPDCoIbrido = True
 
                             ' The lower-cased replaced category is compared with two lower-case
@@ -284,7 +284,7 @@ Namespace BonusFiscali
                 If Not certificatore Then Return False
             End If
 
-            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.eVerificaLibera, True) Then Return False
+            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettista, True) Then Return False
 
             InitControlloVerifiche()
 
@@ -294,7 +294,7 @@ Namespace BonusFiscali
 
             ' Certificatore on a SuperBonus110 scenario leaves here before the DB logging flag is
             ' touched and before dispersions are recalculated.
-            If ClGlobal.prog.SuperBonusCertificatore AndAlso pScenarioCollettivo.TipoDiIntervento = Scenario.E_TIPO_REN.SuperBonus110 Then
+            If ClGlobal.prog.SuperBonusCertificatore AndAlso pScenarioCollettivo.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO Then
                 Return CalcolaProgettoEsistente()
             End If
 
@@ -440,7 +440,7 @@ Namespace BonusFiscali
 
 
             'aggiorno le icone delle tavure
-            SettaIconaMassimali(pScenarioCollettivo.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SuperBonus_110).Rimanenza <= 0 AndAlso pScenarioCollettivo.ValutazioneMassimaliMiTE.Rimanenza <= 0)
+            SettaIconaMassimali(pScenarioCollettivo.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).Rimanenza <= 0 AndAlso pScenarioCollettivo.ValutazioneMassimaliMiTE.Rimanenza <= 0)
 
             ' Progettista saves only the collective scenario. Otherwise the whole set is saved, if
             ' present.
@@ -470,7 +470,7 @@ Namespace BonusFiscali
         Private Function CalcolaVerificheProgetto() As Boolean
             On Error Resume Next
 
-            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.ConformitaLegge90, True) Then Return False
+            If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettista, True) Then Return False
 
             InitControlloVerifiche90()
 

@@ -25,7 +25,7 @@ Partial Public Class ctrDetrazioni
         On Error Resume Next
 
         If pScenarioCollettivo Is Nothing Then Return False
-        If pScenarioCollettivo.TipoDiIntervento <> E_TIPO_REN.RipristinoDanniSisma_Scenario Then Return False
+        If pScenarioCollettivo.TipoDiIntervento <> E_TIPO_REN.PROGETTO Then Return False
 
         'Recupero i files dalla sostituzione
         Dim objSostituzione As Sostituzione
@@ -112,10 +112,10 @@ Partial Public Class ctrDetrazioni
         IO.File.Delete(PATH_File)
 
         'massimali html
-        nomeFile = Path.GetFileName(ctrMassimaliSuperbonus.RecuperaNomeHTML(ClGlobal.folderTemp, String.Empty, clSingoloBonus.E_TIPO_BONUS.Superbonus110))
+        nomeFile = Path.GetFileName(ctrMassimaliSuperbonus.RecuperaNomeHTML(ClGlobal.folderTemp, String.Empty, clSingoloBonus.E_TIPO_BONUS.SUPERBONUS))
         PATH_File = IO.Path.Combine(Strumenti.Programma.Folder_Temp2, nomeFile)
         If IO.File.Exists(PATH_File) Then IO.File.Delete(PATH_File)
-        FilePathCopy = ctrMassimaliSuperbonus.RecuperaNomeHTML(ClGlobal.folderTemp, pScenarioCollettivo.GUID, clSingoloBonus.E_TIPO_BONUS.Superbonus110)
+        FilePathCopy = ctrMassimaliSuperbonus.RecuperaNomeHTML(ClGlobal.folderTemp, pScenarioCollettivo.GUID, clSingoloBonus.E_TIPO_BONUS.SUPERBONUS)
         ZipSystem.DecomprimiSingoloFile(objSostituzione.FileProgetto, Strumenti.Programma.Folder_Temp2, nomeFile, True)
         If System.IO.File.Exists(PATH_File) = False Then
             MsgBox("Non trovo il quadro riepilogativo dei massimali di spesa per il file selezionato" & vbCrLf & _
@@ -161,7 +161,7 @@ Partial Public Class ctrDetrazioni
         CtrMassimali.MostraScenario(pScenarioCollettivo.GUID)
         ' The icon flag is True only when both remainders are zero or below. For example, 0 and
         ' -50 give True, while 100 and 0 give False.
-        SettaIconaMassimali(pScenarioCollettivo.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.Superbonus110).Rimanenza <= 0 AndAlso pScenarioCollettivo.ValutazioneMassimaliMiTE.Rimanenza <= 0)
+        SettaIconaMassimali(pScenarioCollettivo.ValutazioneMassimaliSpesa(clSingoloBonus.E_TIPO_BONUS.SUPERBONUS).Rimanenza <= 0 AndAlso pScenarioCollettivo.ValutazioneMassimaliMiTE.Rimanenza <= 0)
         CtrVerifiche.SelectPrimaVerifica()
         AssistenteMostra()
         StepProgress.Visible = False
@@ -180,8 +180,8 @@ Partial Public Class ctrDetrazioni
             Not pScenarioCollettivo.HaInstallazioneDiColonnine AndAlso
             Not pScenarioCollettivo.HaEliminazioneBarriereArchitettoniche AndAlso
             Not pScenarioCollettivo.HaSostituzioneDiSerramenti AndAlso
-            Not pScenarioCollettivo.HaSostituzioneDi(E_TIPO_SOSTITUZIONES.SistemaSolare) AndAlso
-            Not pScenarioCollettivo.HaSostituzioneDi(E_TIPO_SOSTITUZIONES.Fotovoltaico)) OrElse pScenarioCollettivo.TipoDiIntervento = E_TIPO_REN.RipristinoDanniSisma_Scenario
+            Not pScenarioCollettivo.HaSostituzioneDi(E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO) AndAlso
+            Not pScenarioCollettivo.HaSostituzioneDi(E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO)) OrElse pScenarioCollettivo.TipoDiIntervento = E_TIPO_REN.PROGETTO
     End Function
     Sub ValutaBonus()
         On Error Resume Next
@@ -198,13 +198,13 @@ Partial Public Class ctrDetrazioni
             Exit Sub
         End If
 
-        If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.BonusTermico, True) = False Then Exit Sub
+        If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.BonusFiscali, True) = False Then Exit Sub
         InitControlloValutazione()
         InitControlloMassimali()
 
         ' A certifier on a seismic-repair scenario only sees the tables already saved for the
         ' scenario, with no recalculation.
-        If ClGlobal.prog.SuperBonusCertificatore AndAlso pScenarioCollettivo.TipoDiIntervento = E_TIPO_REN.RipristinoDanniSisma_Scenario Then
+        If ClGlobal.prog.SuperBonusCertificatore AndAlso pScenarioCollettivo.TipoDiIntervento = E_TIPO_REN.PROGETTO Then
             CtrTabellaBonus.MostraScenario(pScenarioCollettivo.GUID)
             CtrMassimali.MostraScenario(pScenarioCollettivo.GUID)
             Exit Sub
@@ -326,8 +326,8 @@ Partial Public Class ctrDetrazioni
                 pScenarioCollettivo.AggiornaValutazioneDetrazioniDaAnteOperam(ClGlobal.Compenso)
                 CtrTabellaBonus.HTML_CreaBonus(pScenarioCollettivo, Me.GUID_UI)
                 CtrMassimali.HTML_CreaBonus(pScenarioCollettivo)
-                clDetrazioni.DettagliU_Media_Legge10 = frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Condensata, ClGlobal.edificio.GUID, IstanzaCalcolo.ZR, Nothing)
-                clDetrazioni.DettagliU_Media_Detrazioni = frmUmedia.Verifica_UMedia(True, True, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Condensata, ClGlobal.edificio.GUID, IstanzaCalcolo.ZR, Nothing)
+                clDetrazioni.DettagliU_Media_Legge10 = frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ClGlobal.edificio.GUID, IstanzaCalcolo.ZR, Nothing)
+                clDetrazioni.DettagliU_Media_Detrazioni = frmUmedia.Verifica_UMedia(True, True, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ClGlobal.edificio.GUID, IstanzaCalcolo.ZR, Nothing)
             End If
         End If
 
@@ -374,12 +374,12 @@ Partial Public Class ctrDetrazioni
             btrxZNR = New Generic.Dictionary(Of Integer, Tuple(Of Double, Double))
             For riga As Integer = 0 To pScenarioCollettivo.Sostituzioni.Count - 1
                 Select Case pScenarioCollettivo.Sostituzioni(riga).Tipo
-                    Case E_TIPO_SOSTITUZIONES.Pellicola
+                    Case E_TIPO_SOSTITUZIONES.E_PELLICOLE
                         'Pellicole solari
                         If CONFRONTA_Pellicole Is Nothing Then CONFRONTA_Pellicole = New Generic.Dictionary(Of String, ApplicazionePellicola)
                         ' A whole-building film is stored under the empty key. Per-unit films use
                         ' the unit GUID, and the first film found for a key wins.
-                        If pScenarioCollettivo.Sostituzioni(riga).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.InteroEdificio Then
+                        If pScenarioCollettivo.Sostituzioni(riga).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             If Not CONFRONTA_Pellicole.ContainsKey("") Then
                                 CONFRONTA_Pellicole.Add("", pScenarioCollettivo.Sostituzioni(riga).Pellicola)
                             End If
@@ -391,7 +391,7 @@ Partial Public Class ctrDetrazioni
                                 CONFRONTA_Pellicole.Add(GUID_UI, pScenarioCollettivo.Sostituzioni(riga).Pellicola)
                             Next
                         End If
-                    Case E_TIPO_SOSTITUZIONES.Ventilazione_ZNR
+                    Case E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                         If pScenarioCollettivo.Sostituzioni(riga).BtrxZNR IsNot Nothing AndAlso pScenarioCollettivo.Sostituzioni(riga).BtrxZNR.Count > 0 Then
                             For Each Sost As SostituzioneBtrx In pScenarioCollettivo.Sostituzioni(riga).BtrxZNR
                                 ' Only the first substitution for a zone is kept. Item1 is the new
@@ -468,9 +468,9 @@ Partial Public Class ctrDetrazioni
         '-----------------------------------------------------------      
         If preparaVerifica OrElse preparaDetrazione Then
             If preparaVerifica Then
-                clDetrazioni.DettagliU_Media_Legge10 = frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Condensata, Me.GUID_UI, IstanzaCalcolo.ZR, Nothing)
+                clDetrazioni.DettagliU_Media_Legge10 = frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, Me.GUID_UI, IstanzaCalcolo.ZR, Nothing)
             End If
-            If preparaDetrazione Then clDetrazioni.DettagliU_Media_Detrazioni = frmUmedia.Verifica_UMedia(True, True, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Condensata, Me.GUID_UI, IstanzaCalcolo.ZR, Nothing)
+            If preparaDetrazione Then clDetrazioni.DettagliU_Media_Detrazioni = frmUmedia.Verifica_UMedia(True, True, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, Me.GUID_UI, IstanzaCalcolo.ZR, Nothing)
             ' Without a window substitution, the vertical-window check reuses the result of the
             ' vertical-closure check.
             If Not pScenarioCollettivo.HaSostituzioneDiSerramenti Then
@@ -480,7 +480,7 @@ Partial Public Class ctrDetrazioni
 
             ' The unheated-zone check is dropped when the scenario has no Ventilazione_ZNR
             ' substitution.
-            If Not pScenarioCollettivo.HaSostituzioneDi(E_TIPO_SOSTITUZIONES.Ventilazione_ZNR) Then
+            If Not pScenarioCollettivo.HaSostituzioneDi(E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR) Then
                 If clDetrazioni.DettagliU_Media_Detrazioni IsNot Nothing Then clDetrazioni.DettagliU_Media_Detrazioni.Verifica_Verticali_Orizzontali_Opache_ZNR = Nothing
             End If
         End If

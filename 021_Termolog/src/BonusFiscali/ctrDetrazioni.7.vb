@@ -26,8 +26,8 @@ Partial Public Class ctrDetrazioni
 
             Select Case pScenarioCollettivo.Sostituzioni(i).Tipo
 
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RimuoviStruttura,
-                    Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ModifichePerDetrazioni
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA,
+                    Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
 
                     Archivi.Certificazione.Sostituzione.SostituisciUnaStruttura(True, ClGlobal.edificio, GUID_UI, prog, nomeDB, pScenarioCollettivo.Sostituzioni(i), False, Nothing)
 
@@ -73,12 +73,12 @@ Partial Public Class ctrDetrazioni
 
                 Select Case .Tipo
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RimuoviStruttura,
-                    Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ModifichePerDetrazioni
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA,
+                    Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
 
                         Select Case .TipoStruttura
 
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
                                 If .IdDopo > 0 Then
                                     ' Ids are de-duplicated, so each element is passed once even
                                     ' when several substitutions target it.
@@ -88,12 +88,12 @@ Partial Public Class ctrDetrazioni
                                 End If
 
 
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Muro,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroContro,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SoffittoRampante
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
 
                                 If .IdDopo > 0 Then
                                     If Not idsOp.Contains(.IdDopo) Then
@@ -110,7 +110,7 @@ Partial Public Class ctrDetrazioni
                                     End If
                                 End If
 
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_Dispersente
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                                 If .IdDopo > 0 Then
                                     If Not idsPav.Contains(.IdDopo) Then
                                         idsPav.Add(.IdDopo)
@@ -118,20 +118,20 @@ Partial Public Class ctrDetrazioni
                                 End If
 
                             ' Non-dispersing floors are never flagged.
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_NonDispersente
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
 
                         End Select
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ModifichePerDetrazioni_U_Finestre
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
 
                         ' A whole-building action flags every window. Otherwise each GUID in
                         ' Estensione is resolved to an id, and GUIDs that resolve to zero or less
                         ' are dropped.
-                        If .EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Totale Then
+                        If .EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             forzatuGGL = True
                         Else
                             For Each gg In .Estensione
-                                Dim idSii As Integer = prog.IstanzaProprieta.RecuperaStrutturaPerGUID(clProprietaProgetto.E_TIPO_STRUTTURA.Singolo, gg, False).id
+                                Dim idSii As Integer = prog.IstanzaProprieta.RecuperaStrutturaPerGUID(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, gg, False).id
                                 If idSii > 0 Then
                                     If Not idsFinGgl.Contains(idSii) Then
                                         idsFinGgl.Add(idSii)
@@ -142,13 +142,13 @@ Partial Public Class ctrDetrazioni
 
                     ' Shares idsFinGgl with the other two window actions, so their partial
                     ' selections are merged into one list.
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ModifichePerDetrazioni_WCD
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
 
-                        If .EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Totale Then
+                        If .EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             forzatuModelloInvernoUI = True
                         Else
                             For Each gg In .Estensione
-                                Dim idSii As Integer = prog.IstanzaProprieta.RecuperaStrutturaPerGUID(clProprietaProgetto.E_TIPO_STRUTTURA.Singolo, gg, False).id
+                                Dim idSii As Integer = prog.IstanzaProprieta.RecuperaStrutturaPerGUID(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, gg, False).id
                                 If idSii > 0 Then
                                     If Not idsFinGgl.Contains(idSii) Then
                                         idsFinGgl.Add(idSii)
@@ -157,13 +157,13 @@ Partial Public Class ctrDetrazioni
                             Next
                         End If
 
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ModificheUAnteOperam
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
 
-                        If .EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Totale Then
+                        If .EstensioneIntervento = Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.Tutto Then
                             forzatuModelloOper = True
                         Else
                             For Each gg In .Estensione
-                                Dim idSii As Integer = prog.IstanzaProprieta.RecuperaStrutturaPerGUID(clProprietaProgetto.E_TIPO_STRUTTURA.Singolo, gg, False).id
+                                Dim idSii As Integer = prog.IstanzaProprieta.RecuperaStrutturaPerGUID(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, gg, False).id
                                 If idSii > 0 Then
                                     If Not idsFinGgl.Contains(idSii) Then
                                         idsFinGgl.Add(idSii)
@@ -209,12 +209,12 @@ Partial Public Class ctrDetrazioni
 
             With pScenarioCollettivo.Sostituzioni(i)
 
-                If .Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RimuoviStruttura OrElse
-                   .Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ModifichePerDetrazioni Then
+                If .Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA OrElse
+                   .Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE Then
 
                     Select Case .TipoStruttura
 
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
                             If .IdDopo > 0 Then
                                 ' When several substitutions hit the same element, the lowest
@@ -226,12 +226,12 @@ Partial Public Class ctrDetrazioni
                                 End If
                             End If
 
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Muro,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Cassonetto,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porta,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.MuroContro,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Solaio,
-                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SoffittoRampante
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PORTA,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO,
+                            Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
 
                             If .IdDopo > 0 Then
                                 If idsOp.ContainsKey(.IdDopo) Then
@@ -252,7 +252,7 @@ Partial Public Class ctrDetrazioni
                                 End If
                             End If
 
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_Dispersente
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
 
                             If .IdDopo > 0 Then
                                 If idsPav.ContainsKey(.IdDopo) Then
@@ -262,7 +262,7 @@ Partial Public Class ctrDetrazioni
                                 End If
                             End If
 
-                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento_NonDispersente
+                        Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
 
                     End Select
 
@@ -426,7 +426,7 @@ Partial Public Class ctrDetrazioni
         Else
 
             ' Exits before autosave or the cursor are touched, so nothing needs restoring.
-            If prog.SoloCERTIFICAZIONE AndAlso pScenarioCollettivo.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Certif_7 Then
+            If prog.SoloCERTIFICAZIONE AndAlso pScenarioCollettivo.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                 MsgBox("Puoi analizzare le verifiche negative direttamente nel progetto. Torna nel file di progetto collegato, accedi al menù Verifica e segui i suggerimenti di TERMOLOG.", MsgBoxStyle.Exclamation, "Attenzione")
                 Exit Sub
             End If
@@ -443,7 +443,7 @@ Partial Public Class ctrDetrazioni
             Else
                 ' The analysis runs only when the Verifiche module is enabled. Otherwise nothing
                 ' changes.
-                If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Verifiche, True) Then
+                If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettista, True) Then
                     CType(ParentForm, frmTermolog).IO_AutoSave_InibisciTemporaneo(True)
 
                     Cursor = Cursors.WaitCursor
@@ -520,7 +520,7 @@ Partial Public Class ctrDetrazioni
 
             Else
 
-                If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Verifiche, True) Then
+                If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Progettista, True) Then
 
                     Cursor = Cursors.WaitCursor
 

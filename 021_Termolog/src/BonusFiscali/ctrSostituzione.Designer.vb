@@ -256,7 +256,7 @@ Partial Class ctrSostituzione
         Me.txtCostoFinestre.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoFinestre, "txtCostoFinestre")
         Me.txtCostoFinestre.Name = "txtCostoFinestre"
-        Me.txtCostoFinestre.StileNumerico = RensaTra.Controlli.StileTestoNumerico.IntegerPart
+        Me.txtCostoFinestre.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtCostoFinestre.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.DEFAULT
         Me.txtCostoFinestre.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoFinestre.ValoreMaxValidazione = 0R
@@ -282,7 +282,7 @@ Partial Class ctrSostituzione
         Me.txtCosto.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCosto, "txtCosto")
         Me.txtCosto.Name = "txtCosto"
-        Me.txtCosto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.IntegerPart
+        Me.txtCosto.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtCosto.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.DEFAULT
         Me.txtCosto.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCosto.ValoreMaxValidazione = 0R
@@ -293,7 +293,7 @@ Partial Class ctrSostituzione
         Me.txtCostoFisso.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
         resources.ApplyResources(Me.txtCostoFisso, "txtCostoFisso")
         Me.txtCostoFisso.Name = "txtCostoFisso"
-        Me.txtCostoFisso.StileNumerico = RensaTra.Controlli.StileTestoNumerico.IntegerPart
+        Me.txtCostoFisso.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtCostoFisso.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.DEFAULT
         Me.txtCostoFisso.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtCostoFisso.ValoreMaxValidazione = 0R
@@ -359,7 +359,7 @@ Partial Class ctrSostituzione
         '
         resources.ApplyResources(Me.txtAreaOpache, "txtAreaOpache")
         Me.txtAreaOpache.Name = "txtAreaOpache"
-        Me.txtAreaOpache.StileNumerico = RensaTra.Controlli.StileTestoNumerico.IntegerPart
+        Me.txtAreaOpache.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtAreaOpache.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.DEFAULT
         Me.txtAreaOpache.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAreaOpache.ValoreMaxValidazione = 0R
@@ -367,7 +367,7 @@ Partial Class ctrSostituzione
         '
         'gridAreaOpache
         '
-        Me.gridAreaOpache.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.[On]
+        Me.gridAreaOpache.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.gridAreaOpache.AllowDrop = True
         resources.ApplyResources(Me.gridAreaOpache, "gridAreaOpache")
         GridBaseStyle1.Name = "Header"
@@ -433,7 +433,7 @@ Partial Class ctrSostituzione
         '
         resources.ApplyResources(Me.txtNrFinestre, "txtNrFinestre")
         Me.txtNrFinestre.Name = "txtNrFinestre"
-        Me.txtNrFinestre.StileNumerico = RensaTra.Controlli.StileTestoNumerico.IntegerPart
+        Me.txtNrFinestre.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.txtNrFinestre.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.DEFAULT
         Me.txtNrFinestre.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtNrFinestre.ValoreMaxValidazione = 0R
@@ -441,7 +441,7 @@ Partial Class ctrSostituzione
         '
         'gridNrFinestre
         '
-        Me.gridNrFinestre.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.[On]
+        Me.gridNrFinestre.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Enabled
         Me.gridNrFinestre.AllowDrop = True
         resources.ApplyResources(Me.gridNrFinestre, "gridNrFinestre")
         GridBaseStyle5.Name = "Header"

@@ -32,7 +32,7 @@ Friend Class ctrSostituzione
     Public Shared Property ListaSerramenti As clCollezioneFinestre
     Public Shared Sub RicaricaListaSerramenti()
         Dim LSerramenti As New clCollezioneFinestre("")
-        LSerramenti.RetrieveFromDB(Programma.Nome_db, ClGlobal.prog, clCollezioneFinestre.E_ORDINA.PerNOME, "", False, False)
+        LSerramenti.RetrieveFromDB(Programma.Nome_db, ClGlobal.prog, clCollezioneFinestre.E_ORDINA.Descrizione_asc, "", False, False)
         ListaSerramenti = LSerramenti
     End Sub
 
@@ -95,13 +95,13 @@ Friend Class ctrSostituzione
         Get
             Select Case Intervento
                 Case ctrInterventi.TipoIntervento.Parete
-                    Return Opaca.E_TIPO.Verticale
+                    Return Opaca.E_TIPO.PARETE
                 Case ctrInterventi.TipoIntervento.Pavimento
-                    Return Opaca.E_TIPO.Orizzontale_inferiore
+                    Return Opaca.E_TIPO.PAVIMENTO
                 Case ctrInterventi.TipoIntervento.Copertura
-                    Return Opaca.E_TIPO.Orizzontale_superiore
+                    Return Opaca.E_TIPO.COPERTURA
                 Case ctrInterventi.TipoIntervento.Soffitto
-                    Return Opaca.E_TIPO.Orizzontale_locale_non_riscaldato
+                    Return Opaca.E_TIPO.SOFFITTO
                 Case Else
                     Return 0
             End Select
@@ -324,18 +324,18 @@ Friend Class ctrSostituzione
         On Error Resume Next
         Dim sost As New Sostituzione
         With sost
-            .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.ELEMENTARE
+            .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
             Select Case Intervento
                 Case ctrInterventi.TipoIntervento.Parete
-                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.PARETE
+                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                 Case ctrInterventi.TipoIntervento.Pavimento
-                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO
+                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                 Case ctrInterventi.TipoIntervento.Copertura
-                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.COPERTURA
+                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                 Case ctrInterventi.TipoIntervento.Soffitto
-                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO
+                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                 Case ctrInterventi.TipoIntervento.Finestra
-                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.FINESTRA
+                    .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
             End Select
 
 
@@ -479,7 +479,7 @@ Friend Class ctrSostituzione
                             End If
                         End If
                     Next
-                Case ClGlobal.E_VERSO.AmbienteNRiscaldato
+                Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                     'ho solo 1 serramento
                     temp.Add(GeneraDispersioneFinestra(FinOld, Me.cmbConfinante.Text, "-", Me.txtNrFinestre.Value))
             End Select
@@ -505,11 +505,11 @@ Friend Class ctrSostituzione
                         'mi hanno inserito solo l'area di 1 struttura
                         temp.Add(GeneraDispersioneOpaca(OpaOld, Me.cmbDisperdeVerso.Text, "-", Me.txtAreaOpache.Value))
                     End If
-                Case ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.AttInt_non_riscaldato
+                Case ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                     'mi hanno inserito solo l'area di 1 struttura
                     temp.Add(GeneraDispersioneOpaca(OpaOld, Me.cmbDisperdeVerso.Text, "-", Me.txtAreaOpache.Value))
                 ' These versi record the adjoining zone text instead of the verso text.
-                Case ClGlobal.E_VERSO.AmbienteNRiscaldato, ClGlobal.E_VERSO.Mediato_SpazioEsterno
+                Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
                     'mi hanno inserito solo l'area di 1 struttura
                     temp.Add(GeneraDispersioneOpaca(OpaOld, Me.cmbConfinante.Text, "-", Me.txtAreaOpache.Value))
             End Select
@@ -942,16 +942,16 @@ Friend Class ctrSostituzione
                 Else
                     Me.PanelConfinante.Visible = False
                 End If
-            Case ClGlobal.E_VERSO.AmbienteNRiscaldato, ClGlobal.E_VERSO.Mediato_SpazioEsterno
+            Case ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO
                 Dim ListaCombo As New List(Of Strumenti.clElementoComboZona)
                 If ClGlobal.prog.IstanzaProprieta.gb_numZoneNon > 0 Then
                     For nz As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZoneNon
                         Dim Item As Archivi.clProprietaProgetto.TIPO_ZONE = ClGlobal.prog.IstanzaProprieta.gb_ZoneNon.Item(nz)
                         'verifica se è necessario mostrare l'ambiente confinante
-                        If Item.TipoZNR = 0 AndAlso versoCorrente = ClGlobal.E_VERSO.AmbienteNRiscaldato Then
+                        If Item.TipoZNR = 0 AndAlso versoCorrente = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                             ListaCombo.Add(New Strumenti.clElementoComboZona(Item.id, Item.Nome))
                         End If
-                        If Item.TipoZNR = 2 AndAlso versoCorrente = ClGlobal.E_VERSO.Mediato_SpazioEsterno Then
+                        If Item.TipoZNR = 2 AndAlso versoCorrente = ClGlobal.E_VERSO.DA_ZONA_NON_RISCALDATA_VERSO_ESTERNO Then
                             ListaCombo.Add(New Strumenti.clElementoComboZona(Item.id, Item.Nome))
                         End If
                         Item = Nothing
@@ -965,7 +965,7 @@ Friend Class ctrSostituzione
                     .ValueMember = "ID"
                     .EndUpdate()
                 End With
-                Me.PanelConfinante.Visible = (versoCorrente = ClGlobal.E_VERSO.AmbienteNRiscaldato)
+                Me.PanelConfinante.Visible = (versoCorrente = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE)
             Case Else
                 Me.PanelConfinante.Visible = False
         End Select
@@ -974,7 +974,7 @@ Friend Class ctrSostituzione
         ' which leaves index 0.
         If Me.cmbConfinante.Items.Count > 0 Then
             Me.cmbConfinante.SelectedIndex = 0
-            If versoCorrente = ClGlobal.E_VERSO.AmbienteNRiscaldato Then
+            If versoCorrente = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                 Select Case Intervento
                     Case ctrInterventi.TipoIntervento.Pavimento
                         Me.cmbConfinante.SelectedIndex = 2

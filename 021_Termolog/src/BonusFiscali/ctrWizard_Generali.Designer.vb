@@ -236,8 +236,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtNrUI, "txtNrUI")
         Me.txtNrUI.Name = "txtNrUI"
         Me.txtNrUI.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtNrUI.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtNrUI.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtNrUI.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtNrUI.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtNrUI, resources.GetString("txtNrUI.ToolTip"))
         Me.txtNrUI.ValoreMaxValidazione = 0R
         Me.txtNrUI.ValoreMinValidazione = 0R
@@ -437,8 +437,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtS_Coperture_ZNR, "txtS_Coperture_ZNR")
         Me.txtS_Coperture_ZNR.Name = "txtS_Coperture_ZNR"
         Me.txtS_Coperture_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtS_Coperture_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtS_Coperture_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtS_Coperture_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtS_Coperture_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Coperture_ZNR.ValoreMaxValidazione = 0R
         Me.txtS_Coperture_ZNR.ValoreMinValidazione = 0R
         '
@@ -447,8 +447,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtS_Pavimento_ZNR, "txtS_Pavimento_ZNR")
         Me.txtS_Pavimento_ZNR.Name = "txtS_Pavimento_ZNR"
         Me.txtS_Pavimento_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtS_Pavimento_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtS_Pavimento_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtS_Pavimento_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtS_Pavimento_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Pavimento_ZNR.ValoreMaxValidazione = 0R
         Me.txtS_Pavimento_ZNR.ValoreMinValidazione = 0R
         '
@@ -457,8 +457,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtS_Parete_ZNR, "txtS_Parete_ZNR")
         Me.txtS_Parete_ZNR.Name = "txtS_Parete_ZNR"
         Me.txtS_Parete_ZNR.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtS_Parete_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtS_Parete_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtS_Parete_ZNR.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtS_Parete_ZNR.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Parete_ZNR.ValoreMaxValidazione = 0R
         Me.txtS_Parete_ZNR.ValoreMinValidazione = 0R
         '
@@ -483,8 +483,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtS_Coperture_Esterno, "txtS_Coperture_Esterno")
         Me.txtS_Coperture_Esterno.Name = "txtS_Coperture_Esterno"
         Me.txtS_Coperture_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtS_Coperture_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtS_Coperture_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtS_Coperture_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtS_Coperture_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Coperture_Esterno.ValoreMaxValidazione = 0R
         Me.txtS_Coperture_Esterno.ValoreMinValidazione = 0R
         '
@@ -509,8 +509,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtS_Pavimento_Esterno, "txtS_Pavimento_Esterno")
         Me.txtS_Pavimento_Esterno.Name = "txtS_Pavimento_Esterno"
         Me.txtS_Pavimento_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtS_Pavimento_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtS_Pavimento_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtS_Pavimento_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtS_Pavimento_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Pavimento_Esterno.ValoreMaxValidazione = 0R
         Me.txtS_Pavimento_Esterno.ValoreMinValidazione = 0R
         '
@@ -535,8 +535,8 @@ Partial Class ctrWizard_Generali
         resources.ApplyResources(Me.txtS_Parete_Esterno, "txtS_Parete_Esterno")
         Me.txtS_Parete_Esterno.Name = "txtS_Parete_Esterno"
         Me.txtS_Parete_Esterno.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtS_Parete_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtS_Parete_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtS_Parete_Esterno.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtS_Parete_Esterno.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtS_Parete_Esterno.ValoreMaxValidazione = 0R
         Me.txtS_Parete_Esterno.ValoreMinValidazione = 0R
         '
@@ -661,8 +661,8 @@ Partial Class ctrWizard_Generali
         Me.txtHMediaLorda_Zona.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtHMediaLorda_Zona.Name = "txtHMediaLorda_Zona"
         Me.txtHMediaLorda_Zona.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtHMediaLorda_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtHMediaLorda_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtHMediaLorda_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtHMediaLorda_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtHMediaLorda_Zona, resources.GetString("txtHMediaLorda_Zona.ToolTip"))
         Me.txtHMediaLorda_Zona.ValoreMaxValidazione = 0R
         Me.txtHMediaLorda_Zona.ValoreMinValidazione = 0R
@@ -675,8 +675,8 @@ Partial Class ctrWizard_Generali
         Me.txtHMediaNetta_Zona.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtHMediaNetta_Zona.Name = "txtHMediaNetta_Zona"
         Me.txtHMediaNetta_Zona.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtHMediaNetta_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtHMediaNetta_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtHMediaNetta_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtHMediaNetta_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtHMediaNetta_Zona, resources.GetString("txtHMediaNetta_Zona.ToolTip"))
         Me.txtHMediaNetta_Zona.ValoreMaxValidazione = 0R
         Me.txtHMediaNetta_Zona.ValoreMinValidazione = 0R
@@ -705,8 +705,8 @@ Partial Class ctrWizard_Generali
         Me.txtVNetto_Zona.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtVNetto_Zona.Name = "txtVNetto_Zona"
         Me.txtVNetto_Zona.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtVNetto_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtVNetto_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtVNetto_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtVNetto_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtVNetto_Zona, resources.GetString("txtVNetto_Zona.ToolTip"))
         Me.txtVNetto_Zona.ValoreMaxValidazione = 0R
         Me.txtVNetto_Zona.ValoreMinValidazione = 0R
@@ -719,8 +719,8 @@ Partial Class ctrWizard_Generali
         Me.txtSupLorda_Zona.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtSupLorda_Zona.Name = "txtSupLorda_Zona"
         Me.txtSupLorda_Zona.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtSupLorda_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtSupLorda_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtSupLorda_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtSupLorda_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtSupLorda_Zona, resources.GetString("txtSupLorda_Zona.ToolTip"))
         Me.txtSupLorda_Zona.ValoreMaxValidazione = 0R
         Me.txtSupLorda_Zona.ValoreMinValidazione = 0R
@@ -741,8 +741,8 @@ Partial Class ctrWizard_Generali
         Me.txtVLordo_Zona.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtVLordo_Zona.Name = "txtVLordo_Zona"
         Me.txtVLordo_Zona.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtVLordo_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtVLordo_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtVLordo_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtVLordo_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtVLordo_Zona, resources.GetString("txtVLordo_Zona.ToolTip"))
         Me.txtVLordo_Zona.ValoreMaxValidazione = 0R
         Me.txtVLordo_Zona.ValoreMinValidazione = 0R
@@ -755,8 +755,8 @@ Partial Class ctrWizard_Generali
         Me.txtSupUtile_Zona.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtSupUtile_Zona.Name = "txtSupUtile_Zona"
         Me.txtSupUtile_Zona.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Intero
-        Me.txtSupUtile_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.ROUND_AuotoDependent
-        Me.txtSupUtile_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Input_Only_DoubleNumber
+        Me.txtSupUtile_Zona.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Automatico
+        Me.txtSupUtile_Zona.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.ToolTip1.SetToolTip(Me.txtSupUtile_Zona, resources.GetString("txtSupUtile_Zona.ToolTip"))
         Me.txtSupUtile_Zona.ValoreMaxValidazione = 0R
         Me.txtSupUtile_Zona.ValoreMinValidazione = 0R

@@ -150,16 +150,16 @@ Public Class frmCILAS_Wizard
                 ' Envelope types set stringF, solar installs set stringP, the listed no-op types
                 ' add nothing, and every other type sets stringI. Each of the three strings is
                 ' set, not appended, so repeated types do not repeat text.
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Copertura, Sostituzione.E_TIPO_SOSTITUZIONES.solare_parete
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Sostituzione.E_TIPO_SOSTITUZIONES.E_RIQUALIFICAZIONE
                     stringF = "Interventi di riqualificazione dell'involucro"
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.installazionefrSolare
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                     stringP = "Installazione di impianto "
                     ' A subtype other than fv or thermal yields both. When there are several solar
                     ' entries, the last one wins.
                     Select Case elemSostituzione.SottoTipo
-                        Case Sostituzione.E_SOTTOTIPO.solare_fv
+                        Case Sostituzione.E_SOTTOTIPO.SolareFoto
                             stringP &= "fotovoltaico"
-                        Case Sostituzione.E_SOTTOTIPO.solare_term
+                        Case Sostituzione.E_SOTTOTIPO.SolareTermo
                             stringP &= "solare termico"
                         Case Else
                             stringP &= "fotovoltaico e solare termico"
@@ -168,12 +168,12 @@ Public Class frmCILAS_Wizard
 
                 ' These types are listed only to keep them out of Case Else. Removing a line makes
                 ' that type add the plant text.
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Serramenti_Canonici ' serr. Canonici
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_Modulante_non_condensazione
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Cappotto_sopra_a_Cappotto
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_stagno_su_generatoreCanna_aperta
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_condensazione_su_Generatore_a_Basamento
-                Case Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_condensazione_su_mensola
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA ' serr. Canonici
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
+                Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
 
                 Case Else
                     stringI = "Interventi di riqualificazione degli impianti"

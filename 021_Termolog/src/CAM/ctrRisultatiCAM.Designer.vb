@@ -167,7 +167,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_2353
         '
-        Me.Grid_2353.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_2353.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_2353.AllowDrop = True
         GridBaseStyle1.Name = "Standard"
         GridBaseStyle1.StyleInfo.Font.Facename = "Tahoma"
@@ -204,7 +204,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_2353.OptimizeInsertRemoveCells = True
         Me.Grid_2353.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_2353.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_2353.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_2353.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_2353.SmartSizeBox = False
         Me.Grid_2353.ThemeName = "Office2007Silver"
         Me.Grid_2353.ThemesEnabled = True
@@ -220,7 +220,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_241
         '
-        Me.Grid_241.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_241.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_241.AllowDrop = True
         GridBaseStyle5.Name = "Standard"
         GridBaseStyle5.StyleInfo.Font.Facename = "Tahoma"
@@ -257,7 +257,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_241.OptimizeInsertRemoveCells = True
         Me.Grid_241.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_241.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_241.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_241.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_241.SmartSizeBox = False
         Me.Grid_241.ThemeName = "Office2007Silver"
         Me.Grid_241.ThemesEnabled = True
@@ -290,7 +290,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_2352
         '
-        Me.Grid_2352.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_2352.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_2352.AllowDrop = True
         GridBaseStyle9.Name = "Standard"
         GridBaseStyle9.StyleInfo.Font.Facename = "Tahoma"
@@ -327,7 +327,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_2352.OptimizeInsertRemoveCells = True
         Me.Grid_2352.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_2352.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_2352.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_2352.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_2352.SmartSizeBox = False
         Me.Grid_2352.ThemeName = "Office2007Silver"
         Me.Grid_2352.ThemesEnabled = True
@@ -341,7 +341,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_2351
         '
-        Me.Grid_2351.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_2351.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_2351.AllowDrop = True
         GridBaseStyle13.Name = "Standard"
         GridBaseStyle13.StyleInfo.Font.Facename = "Tahoma"
@@ -378,7 +378,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_2351.OptimizeInsertRemoveCells = True
         Me.Grid_2351.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_2351.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_2351.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_2351.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_2351.SmartSizeBox = False
         Me.Grid_2351.ThemeName = "Office2007Silver"
         Me.Grid_2351.ThemesEnabled = True
@@ -404,7 +404,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_232_Top
         '
-        Me.Grid_232_Top.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_232_Top.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_232_Top.AllowDrop = True
         GridBaseStyle17.Name = "Standard"
         GridBaseStyle17.StyleInfo.Font.Facename = "Tahoma"
@@ -441,7 +441,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_232_Top.OptimizeInsertRemoveCells = True
         Me.Grid_232_Top.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_232_Top.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_232_Top.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_232_Top.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_232_Top.SmartSizeBox = False
         Me.Grid_232_Top.ThemeName = "Office2007Silver"
         Me.Grid_232_Top.ThemesEnabled = True
@@ -462,7 +462,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_2357
         '
-        Me.Grid_2357.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_2357.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_2357.AllowDrop = True
         GridBaseStyle21.Name = "Standard"
         GridBaseStyle21.StyleInfo.Font.Facename = "Tahoma"
@@ -499,7 +499,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_2357.OptimizeInsertRemoveCells = True
         Me.Grid_2357.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_2357.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_2357.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_2357.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_2357.SmartSizeBox = False
         Me.Grid_2357.ThemeName = "Office2007Silver"
         Me.Grid_2357.ThemesEnabled = True
@@ -513,7 +513,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_233
         '
-        Me.Grid_233.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_233.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_233.AllowDrop = True
         GridBaseStyle25.Name = "Standard"
         GridBaseStyle25.StyleInfo.Font.Facename = "Tahoma"
@@ -550,7 +550,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_233.OptimizeInsertRemoveCells = True
         Me.Grid_233.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_233.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_233.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_233.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_233.SmartSizeBox = False
         Me.Grid_233.ThemeName = "Office2007Silver"
         Me.Grid_233.ThemesEnabled = True
@@ -564,7 +564,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_232
         '
-        Me.Grid_232.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_232.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_232.AllowDrop = True
         GridBaseStyle29.Name = "Standard"
         GridBaseStyle29.StyleInfo.Font.Facename = "Tahoma"
@@ -601,7 +601,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_232.OptimizeInsertRemoveCells = True
         Me.Grid_232.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_232.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_232.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_232.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_232.SmartSizeBox = False
         Me.Grid_232.ThemeName = "Office2007Silver"
         Me.Grid_232.ThemesEnabled = True
@@ -615,7 +615,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_BACS
         '
-        Me.Grid_BACS.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_BACS.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_BACS.AllowDrop = True
         GridBaseStyle33.Name = "Standard"
         GridBaseStyle33.StyleInfo.Font.Facename = "Tahoma"
@@ -652,7 +652,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_BACS.OptimizeInsertRemoveCells = True
         Me.Grid_BACS.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_BACS.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_BACS.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_BACS.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_BACS.SmartSizeBox = False
         Me.Grid_BACS.ThemeName = "Office2007Silver"
         Me.Grid_BACS.ThemesEnabled = True
@@ -674,7 +674,7 @@ Partial Class ctrRisultatiCAM
         '
         'Grid_248
         '
-        Me.Grid_248.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Always
+        Me.Grid_248.AccelerateScrolling = Syncfusion.Windows.Forms.AccelerateScrollingBehavior.Both
         Me.Grid_248.AllowDrop = True
         GridBaseStyle37.Name = "Standard"
         GridBaseStyle37.StyleInfo.Font.Facename = "Tahoma"
@@ -711,7 +711,7 @@ Partial Class ctrRisultatiCAM
         Me.Grid_248.OptimizeInsertRemoveCells = True
         Me.Grid_248.RowHeightEntries.AddRange(New Syncfusion.Windows.Forms.Grid.GridRowHeight() {New Syncfusion.Windows.Forms.Grid.GridRowHeight(0, 21)})
         Me.Grid_248.SerializeCellsBehavior = Syncfusion.Windows.Forms.Grid.GridSerializeCellsBehavior.SerializeValues
-        Me.Grid_248.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.VisualStyle
+        Me.Grid_248.ShowCurrentCellBorderBehavior = Syncfusion.Windows.Forms.Grid.GridShowCurrentCellBorder.WhenGridActive
         Me.Grid_248.SmartSizeBox = False
         Me.Grid_248.ThemeName = "Office2007Silver"
         Me.Grid_248.ThemesEnabled = True

@@ -9,7 +9,7 @@ Namespace CAM
 ''' time.
 ''' </summary>
 Public Class ctrRisultatiCAM
-    Private DecretoCorrente As Archivi.clProgetto.eDECRETO = Archivi.clProgetto.eDECRETO.NUOVO_2520
+    Private DecretoCorrente As Archivi.clProgetto.eDECRETO = Archivi.clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
 
     ''' <summary>
     ''' A criterion with no entry here reads as not required. Entries are added on first write and

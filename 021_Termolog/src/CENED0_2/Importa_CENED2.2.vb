@@ -23,137 +23,137 @@ Partial Public Class Importa_CENED2
                 ' suffix gives 0, which matches no case and falls through to the final Return.
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A6
-                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.A7
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_007
+                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIL_008
                 End Select
             Case "ASP" 'angolo solaio parete
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.C6
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_007
                     ' In this family, numbers 8 to 11 continue into the M types rather than the C
                     ' types.
-                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M0
-                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M1
-                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M2
-                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M3
+                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_008
+                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_009
+                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_010
+                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_011
                 End Select
             Case "ARI" 'architrave isolato
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.E6
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_007
                     ' In this family, numbers 8 to 11 continue into the N types.
-                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.N0
-                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.N1
-                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.N2
-                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.N3
+                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_008
+                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_009
+                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_010
+                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ARI_011
                 End Select
             Case "COP" 'copertura piana
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F6
-                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F7
-                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F8
-                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F9
-                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.F10
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_007
+                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_008
+                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_009
+                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_010
+                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_011
                     ' In this family, numbers 12 to 15 map to I0..I3 and 16 to 18 map to O0..O2.
-                    Case 12 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.I0
-                    Case 13 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.I1
-                    Case 14 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.I2
-                    Case 15 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.I3
-                    Case 16 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.O0
-                    Case 17 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.O1
-                    Case 18 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.O2
+                    Case 12 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_012
+                    Case 13 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_013
+                    Case 14 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_014
+                    Case 15 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_015
+                    Case 16 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_016
+                    Case 17 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_017
+                    Case 18 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COP_018
                 End Select
             Case "SOL" 'platea
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.P6
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SOL_007
                 End Select
             Case "PIN" 'giunto parete centrato
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.G0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.G1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.G2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.G3
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIN_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIN_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIN_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.PIN_004
                 End Select
             Case "BAL" 'balcone
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.B6
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.BAL_007
                 End Select
             Case "SER" 'serramento
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D2
-                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D3
-                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D4
-                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D5
-                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D6
-                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D7
-                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D8
-                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D9
-                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D10
-                    Case 12 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D11
-                    Case 13 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D12
-                    Case 14 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D13
-                    Case 15 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D14
-                    Case 16 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D15
-                    Case 17 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D16
-                    Case 18 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.D17
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_003
+                    Case 4 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_004
+                    Case 5 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_005
+                    Case 6 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_006
+                    Case 7 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_007
+                    Case 8 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_008
+                    Case 9 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_009
+                    Case 10 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_010
+                    Case 11 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_011
+                    Case 12 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_012
+                    Case 13 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_013
+                    Case 14 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_014
+                    Case 15 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_015
+                    Case 16 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_016
+                    Case 17 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_017
+                    Case 18 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.SER_018
                 End Select
             Case "COM" 'controtelaio mobile
                 Dim num As Double = Val(result(1))
                 Select Case num
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.L0
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.L1
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.L2
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COM_001
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COM_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.COM_003
                 End Select
             Case "DIS" 'distacco tra pareti
                 Dim num As Double = Val(result(1))
                 Select Case num
                     ' These numbers run in reverse order: 1 gives M3T and 3 gives M1T.
-                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M3T
-                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M2T
-                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.M1T
+                    Case 1 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.DIS_003
+                    Case 2 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.DIS_002
+                    Case 3 : Return Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.DIS_001
 
                 End Select
         End Select
@@ -181,7 +181,7 @@ Partial Public Class Importa_CENED2
                 If dictID.ContainsKey(idRif) Then apporto.IDStruttura = dictID(idRif)
                 ' All records share the surface's GUIDApporti, which ties them to p_disp.
                 apporto.GUIDApporti = p_disp.GUIDApporti
-                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.Ostruzione
+                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                 apporto.descrizione = "Ostruzione"
                 apporto.TipoStruttura = tipoStruttura
                 apporto.indexConsideraOstacolo = 0
@@ -208,7 +208,7 @@ Partial Public Class Importa_CENED2
                 apporto.IDLocale = p_disp.IDLocale
                 If dictID.ContainsKey(idRif) Then apporto.IDStruttura = dictID(idRif)
                 apporto.GUIDApporti = p_disp.GUIDApporti
-                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 apporto.descrizione = "Aggetto Orizzontale"
                 apporto.TipoStruttura = tipoStruttura
                 If DictOmbr(dispersione.rifOmbre).input.alpha_oSpecified Then
@@ -234,7 +234,7 @@ Partial Public Class Importa_CENED2
                 apporto.IDLocale = p_disp.IDLocale
                 If dictID.ContainsKey(idRif) Then apporto.IDStruttura = dictID(idRif)
                 apporto.GUIDApporti = p_disp.GUIDApporti
-                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoVerticale
+                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                 apporto.descrizione = "Aggetto verticale"
                 apporto.TipoStruttura = tipoStruttura
                 If DictOmbr(dispersione.rifOmbre).input.beta_f_sxSpecified Then
@@ -259,7 +259,7 @@ Partial Public Class Importa_CENED2
                 apporto.IDLocale = p_disp.IDLocale
                 If dictID.ContainsKey(idRif) Then apporto.IDStruttura = dictID(idRif)
                 apporto.GUIDApporti = p_disp.GUIDApporti
-                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoVerticaleDestro
+                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                 apporto.descrizione = "Aggetto verticale"
                 apporto.TipoStruttura = tipoStruttura
                 If DictOmbr(dispersione.rifOmbre).input.beta_f_dxSpecified Then

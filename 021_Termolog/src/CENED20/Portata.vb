@@ -371,9 +371,9 @@ Namespace CENED20
         End If
 
 
-        VentilazioneH = locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._H)
-        VentilazioneC = locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._C)
-        VentilazioneV = locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._V)
+        VentilazioneH = locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
+        VentilazioneC = locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
+        VentilazioneV = locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione)
 
         ' This must run before the mechanical checks below, because VentilazioneMeccanicaH/C/V
         ' read the same flag. Once it is cleared, MeccanicaH/C/V stay Nothing, the fan, diffuser
@@ -517,7 +517,7 @@ Namespace CENED20
         'Solo per impianti che non prelevano aria da fancoil
         If Diretta Then
             Select Case kk.QualeServizio
-                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._H
+                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento
                     For Each ramificazioneH In Zona.Get_Ramificazioni_H_Attive("STATODIFATTO")
                         For Each guidPortata In ramificazioneH.listaGUID_PortateAriaMeccaniche
                             If guidPortata = VentilazioneH.PortataDiretta.GUID Then
@@ -525,7 +525,7 @@ Namespace CENED20
                             End If
                         Next
                     Next
-                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._C
+                Case clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento
                     For Each ramificazioneC In Zona.Get_Ramificazioni_C_Attive("STATODIFATTO")
                         For Each guidPortata In ramificazioneC.listaGUID_PortateAriaMeccaniche
                             If guidPortata = kk.PortataDiretta.GUID Then
@@ -549,19 +549,19 @@ Namespace CENED20
             Return 1
         End If
 
-        If kk.QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione._C Then
-            If (meccanica.boolFreeCooling AndAlso meccanica.cmbTipologiaVentilazione <> clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione._BilanciataeRecuperatore) Then
+        If kk.QualeServizio = clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento Then
+            If (meccanica.boolFreeCooling AndAlso meccanica.cmbTipologiaVentilazione <> clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata) Then
                 Return 5
             End If
         End If
 
 
         Select Case meccanica.cmbTipologiaVentilazione
-            Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione._Aspirazione
+            Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.AspirazioneMeccanica_ARIAComburente_Locale
                 Return 2
-            Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione._Immissione
+            Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_ibrida_meccanica_naturale
                 Return 3
-            Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione._BilanciataeRecuperatore
+            Case clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata
                 Return 4
             Case Else
                 Return 1
@@ -622,13 +622,13 @@ Namespace CENED20
         With meccanica
 
             Select Case .enumFunzionamentoVentilatori
-                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori._ImmissioneAspirazione
+                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_con_recupero
                     Return 4
-                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori._SoloImmissione
+                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_immissione
                     Return 3
-                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori._SoloAspirazione
+                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.Solo_ventilatore_estrazione
                     Return 2
-                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori._NonPresente
+                Case clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori.NON_FUNZIONANTE
                     Return 1
                 Case Else
                     Return 0

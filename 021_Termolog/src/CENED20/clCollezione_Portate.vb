@@ -22,9 +22,9 @@ Namespace CENED20
             For Each Zona In Zone
                 For Each locale In Zona.collLocali
 
-                    clVMC = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.VMC)
-                    clVMCpdf = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.VMCPDF)
-                    clTermico = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.TERMICO)
+                    clVMC = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione)
+                    clVMCpdf = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
+                    clTermico = locale.collVentilazione_Servizi.FindBy_Servizio(TERMOLOG.Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento)
 
                     ' A room with none of the three services adds nothing.
                     If clVMC Is Nothing AndAlso clVMCpdf Is Nothing AndAlso clTermico Is Nothing Then Continue For

@@ -77,7 +77,7 @@ Namespace CENED20
 
             Progetto.TipologiaCostruttiva = 0
             Progetto.SoloCERTIFICAZIONE = True
-            Progetto.Decreto = TERMOLOG.Archivi.clProgetto.eDECRETO.DM_2_agosto_2017
+            Progetto.Decreto = TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA
             Progetto.DecretoUltimoCalcolo = Progetto.Decreto
 
             Progetto.EseguiCalcoloProgetto_Estivo = False
@@ -285,8 +285,8 @@ Namespace CENED20
 
                     ZonaRiscaldata.Ramificazioni_H(0).GUID_SI = guidRamosH_UI
                     ZonaRiscaldata.Ramificazioni_H(0).LocaliHMinore4m = True
-                    ZonaRiscaldata.Ramificazioni_H(0).enum_Descrizione_Minore4 = TERMOLOG.Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete_controsoffitto_zoccolo
-                    ZonaRiscaldata.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = TERMOLOG.Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannelli_radianti_soffitto
+                    ZonaRiscaldata.Ramificazioni_H(0).enum_Descrizione_Minore4 = TERMOLOG.Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Pannelli_a_parete
+                    ZonaRiscaldata.Ramificazioni_H(0).enum_Descrizione_Maggiore4 = TERMOLOG.Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Pannello_radiante_su_SOFFITTO_Presenza_mobilio_non_ventilato
                     ZonaRiscaldata.Ramificazioni_H(0).cmbHLocale = 0
                     ZonaRiscaldata.Ramificazioni_H(0).check1 = False
                     ZonaRiscaldata.Ramificazioni_H(0).check2 = False
@@ -792,7 +792,7 @@ Namespace CENED20
                 If listaDispersioni(i).Verso = "" Then listaDispersioni(i).Verso = "-"
 
                 listaDispersioni(i).Crono = crono2
-                If listaDispersioni(i).tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Vetro_Singolo_Doppio Then
+                If listaDispersioni(i).tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                     listaDispersioni(i).Codice = "SE" & crono2.ToString("000")
                 Else
                     listaDispersioni(i).Codice = "PA" & crono2.ToString("000")

@@ -24,11 +24,11 @@ Partial Public Class Attestato
         ' temperatures and humidities read the first zone of whichever set was loaded.
         ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(Archivi.ClGlobal.prog, folderTemp, False)
         If Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.EDIFICIO, Archivi.ClGlobal.edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, Archivi.ClGlobal.edificio, "", False, False, False)
         ElseIf Archivi.ClGlobal.prog.SuperBonus Then
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.EDIFICIO, Archivi.ClGlobal.edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, Archivi.ClGlobal.edificio, "", False, False, False)
         Else
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZONE_RISCALDATE_X_UNITA_IMMOBILIARE, Archivi.ClGlobal.edificio, GUID, False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, Archivi.ClGlobal.edificio, GUID, False, False, False)
         End If
 
         daRisultatiAIstanzaAPEHtml = New clApeHtml
@@ -44,7 +44,7 @@ Partial Public Class Attestato
         Select Case Archivi.ClGlobal.prog.istanzaComune.IDRegione
             Case Archivi.Elementi.Comune.E_ID_REGIONE.VALLE_D_AOSTA
                 nomeRegione = "valdaosta"
-            Case Archivi.Elementi.Comune.E_ID_REGIONE.TRENTINO_ALTO_ADIGE_SUDTIROLO
+            Case Archivi.Elementi.Comune.E_ID_REGIONE.Trentino_Alto_Adige
                 nomeRegione = "sudtirolo"
             Case Archivi.Elementi.Comune.E_ID_REGIONE.FRIULI_VENEZIA_GIULIA
                 nomeRegione = "friuli"
@@ -154,7 +154,7 @@ Partial Public Class Attestato
                 ' ENEA classification is used, both minus one. For example subclass 1 gives index
                 ' 0.
                 If Archivi.Edificio.clZonaRiscaldata_11300.SubClassificazione_Esiste(ui.function_DestinazioneUso(Archivi.ClGlobal.prog)) Then
-                    If ui.function_DestinazioneUso(Archivi.ClGlobal.prog) = Archivi.clProgetto.E_CLASSIFICAZIONE.RESIDENZIALE Then
+                    If ui.function_DestinazioneUso(Archivi.ClGlobal.prog) = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1 Then
                         idx = CInt(ui.function_SubClassificazione(Archivi.ClGlobal.prog)) - 1
                     Else
                         idx = Archivi.clProgetto.GetClassificazioneENEA(ui.function_DestinazioneUso(Archivi.ClGlobal.prog)) - 1
@@ -166,9 +166,9 @@ Partial Public Class Attestato
                 daRisultatiAIstanzaAPEHtml.pagina1.classEdificioSoloCodice = Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(idx)
             End If
 
-            daRisultatiAIstanzaAPEHtml.pagina1.Cen = Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.CENTRALIZZATO
-            daRisultatiAIstanzaAPEHtml.pagina1.Aut = Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.AUTONOMO
-            daRisultatiAIstanzaAPEHtml.pagina1.Gup = Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA_IMMOBILIARI
+            daRisultatiAIstanzaAPEHtml.pagina1.Cen = Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO
+            daRisultatiAIstanzaAPEHtml.pagina1.Aut = Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE
+            daRisultatiAIstanzaAPEHtml.pagina1.Gup = Archivi.ClGlobal.prog.APE2015_OggettoAttestato = Archivi.clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA
 
         End If
 
@@ -178,12 +178,12 @@ Partial Public Class Attestato
 
         ' All six flags compare the same MotivoRilascio, so at most one is True before the
         ' conventional override.
-        daRisultatiAIstanzaAPEHtml.pagina1.nuovaCostruzione = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.CONSTRUCTION
-        daRisultatiAIstanzaAPEHtml.pagina1.passaggioProp = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.CHANGE_OWNERSHIP
-        daRisultatiAIstanzaAPEHtml.pagina1.locazione = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.LOCATION_CONTRACT_SALE
+        daRisultatiAIstanzaAPEHtml.pagina1.nuovaCostruzione = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.Nuova_costruzione
+        daRisultatiAIstanzaAPEHtml.pagina1.passaggioProp = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.Passaggio_di_proprieta
+        daRisultatiAIstanzaAPEHtml.pagina1.locazione = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.Locazione
         daRisultatiAIstanzaAPEHtml.pagina1.ristruttImp = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.RISTRUTTURAZIONE_IMPORTANTE
-        daRisultatiAIstanzaAPEHtml.pagina1.riqEner = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.ENERGY_RIQUALIFICATION
-        daRisultatiAIstanzaAPEHtml.pagina1.altro = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.OTHER
+        daRisultatiAIstanzaAPEHtml.pagina1.riqEner = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.Riqualificazione_energetica
+        daRisultatiAIstanzaAPEHtml.pagina1.altro = Archivi.ClGlobal.prog.MotivoRilascio = Archivi.clProgetto.E_MOTIVAZIONE_RILASCIO.Altro
         daRisultatiAIstanzaAPEHtml.pagina1.altroStr = Archivi.ClGlobal.prog.MotivoRilascio_ALTRO
 
         ' altro is forced True and altroStr replaced. The reason flag set from MotivoRilascio
@@ -433,7 +433,7 @@ Partial Public Class Attestato
 
                 ' Under DM 2016 with the ACE_APE_AQE print, the image is the one produced for GUID
                 ' in folderTemp instead of the fixed quality image.
-                If Archivi.ClGlobal.prog.Decreto = Archivi.clProgetto.eDECRETO.DM_23_06_2016 AndAlso qualeStampa = frmTermolog.E_QUALE_STAMPA.ACE_APE_AQE Then
+                If Archivi.ClGlobal.prog.Decreto = Archivi.clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO AndAlso qualeStampa = frmTermolog.E_QUALE_STAMPA.ACE_APE_AQE Then
                     img = clCertificazione_Immagini_Legge90_Trento.OUTPUT_nomefileImmagine_PrestazioneInverno_TRENTO(folderTemp, GUID, False)
                 Else
 
@@ -489,7 +489,7 @@ Partial Public Class Attestato
 
             Else
 
-                If Archivi.ClGlobal.prog.Decreto = Archivi.clProgetto.eDECRETO.DM_23_06_2016 AndAlso qualeStampa = frmTermolog.E_QUALE_STAMPA.ACE_APE_AQE Then
+                If Archivi.ClGlobal.prog.Decreto = Archivi.clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO AndAlso qualeStampa = frmTermolog.E_QUALE_STAMPA.ACE_APE_AQE Then
                     img = clCertificazione_Immagini_Legge90_Trento.OUTPUT_nomefileImmagine_PrestazioneEstate_TRENTO(folderTemp, GUID, False)
                 Else
 
@@ -641,16 +641,16 @@ Partial Public Class Attestato
             ' Unlike the other carriers it is listed even when the computed yearly quantity is
             ' zero.
             daRisultatiAIstanzaAPEHtml.pagina2.EECheck = True
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_ENERGIA_ELETTRICA, Um)
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica, Um)
             ' Math.Round rounds halves to the even number, so 2.5 prints as 2 and 3.5 as 4.
             daRisultatiAIstanzaAPEHtml.pagina2.EEConsumo = CStr(Math.Round(Consumo)) & " " & Um
         End If
 
         ' 1.2  Gas Naturale
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_GAS_NATURALE, Dizionario) OrElse
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, Dizionario) OrElse
             Archivi.ClGlobal.prog.IsLombardia Then
             ' Dizionario is shared by every boolUsoVettoreEnergetico2 call on this page.
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_GAS_NATURALE, Um)
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Gas_naturale, Um)
 
             'Valuto Prima Aqui se esiste il vettore prima (in quanto 
             'in lombardia esiste sempre anche se poi non si usa).
@@ -662,8 +662,8 @@ Partial Public Class Attestato
         End If
 
         ' 1.3 GPL
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_GPL, Dizionario) Then
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_GPL, Um)
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.GPL, Dizionario) Then
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.GPL, Um)
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.GPLCheck = True
                 daRisultatiAIstanzaAPEHtml.pagina2.GPLConsumo = CStr(Math.Round(Consumo)) & " " & Um
@@ -671,8 +671,8 @@ Partial Public Class Attestato
         End If
 
         ' 1.4 Carbone
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_CARBONE, Dizionario) Then
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_CARBONE, Um)
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Carbone, Dizionario) Then
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Carbone, Um)
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.CarbCheck = True
                 daRisultatiAIstanzaAPEHtml.pagina2.CarbConsumo = CStr(Math.Round(Consumo)) & " " & Um
@@ -680,12 +680,12 @@ Partial Public Class Attestato
         End If
 
         ' 1.5 Gasolio
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_GASOLIO, Dizionario) OrElse
-            risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_GASOLIO_X_RISCALDAMENTO, Dizionario) Then
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Gasolio, Dizionario) OrElse
+            risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Gasolio, Dizionario) Then
             ' Both diesel categories are added together. The printed unit is the one returned by
             ' the second call, so both quantities are summed as if in that unit.
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_GASOLIO, Um)
-            Dim Consumo2 As Double = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_GASOLIO_X_RISCALDAMENTO, Um)
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Gasolio, Um)
+            Dim Consumo2 As Double = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Gasolio, Um)
             Consumo += Consumo2
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.GasolCheck = True
@@ -694,8 +694,8 @@ Partial Public Class Attestato
         End If
 
         ' 1.6 Biomassa solida
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.BIOMASSE_SOLIDE, Dizionario) Then
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.BIOMASSE_SOLIDE, Um)
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, Dizionario) Then
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida, Um)
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.BioSolCheck = True
                 daRisultatiAIstanzaAPEHtml.pagina2.BioSolConsumo = CStr(Math.Round(Consumo)) & " " & Um
@@ -703,8 +703,8 @@ Partial Public Class Attestato
         End If
 
         ' 1.7 Biomassa liquida
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE, Dizionario) Then
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE, Um)
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, Dizionario) Then
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, Um)
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.BioLiqCheck = True
                 daRisultatiAIstanzaAPEHtml.pagina2.BioLiqConsumo = CStr(Math.Round(Consumo)) & " " & Um
@@ -746,14 +746,14 @@ Partial Public Class Attestato
         End If
 
         ' 1.11 Teleriscaldamento
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SC_TELERISCALDAMENTO, Dizionario) OrElse risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_TELERISCALDAMENTO_EP_OLD, Dizionario) Then
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Dizionario) OrElse risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Dizionario) Then
             ' When both district heating categories are in use their quantities are added. The
             ' unit is the one returned by the last call made.
-            If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SC_TELERISCALDAMENTO, Dizionario) Then
-                Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SC_TELERISCALDAMENTO, Um)
+            If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Dizionario) Then
+                Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Um)
             End If
-            If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SE_TELERISCALDAMENTO_EP_OLD, Dizionario) Then
-                Consumo += risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SE_TELERISCALDAMENTO_EP_OLD, Um)
+            If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Dizionario) Then
+                Consumo += risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento, Um)
             End If
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.TlriscCheck = True
@@ -762,8 +762,8 @@ Partial Public Class Attestato
         End If
 
         ' 1.11 Teleraffrescamento
-        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.SC_TELERAFFRESCAMENTO, Dizionario) Then
-            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.SC_TELERAFFRESCAMENTO, Um)
+        If risultati_2013.boolUsoVettoreEnergetico2(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento, Dizionario) Then
+            Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento, Um)
             If Consumo > 0 Then
                 daRisultatiAIstanzaAPEHtml.pagina2.TlraffCheck = True
                 daRisultatiAIstanzaAPEHtml.pagina2.TlraffConsumo = CStr(Math.Round(Consumo)) & " " & Um
@@ -932,7 +932,7 @@ Partial Public Class Attestato
             ' page.
             For Each i As Archivi.clCombustibile.E_CATEGORIA In [Enum].GetValues(GetType(Archivi.clCombustibile.E_CATEGORIA))
 
-                If i = Archivi.clCombustibile.E_CATEGORIA.SE_ENERGIA_ELETTRICA OrElse
+                If i = Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica OrElse
                     risultati_2013.boolUsoVettoreEnergetico2(i, Dizionario) Then
 
                     Consumo = risultati_2013.VettoreEnergetico_QuantitaAnnuaConsumata(i, Um)
@@ -1112,9 +1112,9 @@ Partial Public Class Attestato
             daRisultatiAIstanzaAPEHtml.pagina4.NoteGenericheAttestato = dg.NoteGenericheAttestato
         End If
 
-        daRisultatiAIstanzaAPEHtml.pagina4.Cert1 = Archivi.ClGlobal.prog.TipoCertificatore = Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.DIRETTA
-        daRisultatiAIstanzaAPEHtml.pagina4.Cert2 = Archivi.ClGlobal.prog.TipoCertificatore = Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.SUPPORTO
-        daRisultatiAIstanzaAPEHtml.pagina4.Cert3 = Archivi.ClGlobal.prog.TipoCertificatore = Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.COLLABORAZIONE
+        daRisultatiAIstanzaAPEHtml.pagina4.Cert1 = Archivi.ClGlobal.prog.TipoCertificatore = Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Ente_OrganismoPubblico
+        daRisultatiAIstanzaAPEHtml.pagina4.Cert2 = Archivi.ClGlobal.prog.TipoCertificatore = Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.TecnicoAbilitato
+        daRisultatiAIstanzaAPEHtml.pagina4.Cert3 = Archivi.ClGlobal.prog.TipoCertificatore = Archivi.clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.EnergyManager
         daRisultatiAIstanzaAPEHtml.pagina4.tecnicoCertificatore = DatiGenerali.RecuperoTecnicoCertificatore
 
         daRisultatiAIstanzaAPEHtml.pagina4.DichiarazioneIndipendenzaIndex = Archivi.ClGlobal.prog.DichiarazioneIndipendenzaIndice

@@ -141,12 +141,12 @@ Partial Public Class Attestato
 
             Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Tipo
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.solaio_su_esterno
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
                     ' This first pass lists only the windows, so they come before all opaque rows
                     ' in the result. A window is skipped when neither collection has a dispersion
                     ' for it.
-                    If (gdCollectionDispersioniRiscaldato.GetDispersioniStruttura(ix, clProprietaProgetto.E_TIPO_STRUTTURA.solaio_su_esterno).Count = 0 AndAlso gdCollectionDispersioniNonRiscaldato.GetDispersioniStruttura(ix, clProprietaProgetto.E_TIPO_STRUTTURA.solaio_su_esterno).Count = 0) Then
+                    If (gdCollectionDispersioniRiscaldato.GetDispersioniStruttura(ix, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA).Count = 0 AndAlso gdCollectionDispersioniNonRiscaldato.GetDispersioniStruttura(ix, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA).Count = 0) Then
                         Continue For
                     End If
 
@@ -179,7 +179,7 @@ Partial Public Class Attestato
 
             Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Tipo
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.parete_esterna, clProprietaProgetto.E_TIPO_STRUTTURA.parete_su_sottotetto
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.parete_esterna, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                     ' Within outer walls and walls toward the attic, the opaque subtype picks the
                     ' group. Floors, walls and ground slabs go to the vertical group (TAG1 2),
@@ -194,7 +194,7 @@ Partial Public Class Attestato
                             If istanzaSACE_2016.IDComboOpacheVerticali.ContainsKey(ix) = True Then strutturaSACE.TEXT2 = istanzaSACE_2016.IDComboOpacheVerticali(ix)
                             If istanzaSACE_2016.IDComboOpacheVerticaliAltro.ContainsKey(ix) = True Then strutturaSACE.TEXT3 = istanzaSACE_2016.IDComboOpacheVerticaliAltro(ix)
                             struttureSACE.Add(strutturaSACE)
-                        Case clProprietaProgetto.E_TIPO_OPACA.solaio, clProprietaProgetto.E_TIPO_OPACA.volteAVela
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA, clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                             strutturaSACE = New APE_StrutturaSACE
                             strutturaSACE.TAG1 = 3
                             strutturaSACE.TEXT1 = ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Nome
@@ -212,7 +212,7 @@ Partial Public Class Attestato
                             If istanzaSACE_2016.IDComboOpacheVerticali.ContainsKey(ix) = True Then strutturaSACE.TEXT2 = istanzaSACE_2016.IDComboOpacheVerticali(ix)
                             If istanzaSACE_2016.IDComboOpacheVerticaliAltro.ContainsKey(ix) = True Then strutturaSACE.TEXT3 = istanzaSACE_2016.IDComboOpacheVerticaliAltro(ix)
                             struttureSACE.Add(strutturaSACE)
-                        Case clProprietaProgetto.E_TIPO_OPACA.basamento
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
 
                             strutturaSACE = New APE_StrutturaSACE
                             strutturaSACE.TAG1 = 4
@@ -222,7 +222,7 @@ Partial Public Class Attestato
                             If istanzaSACE_2016.IDComboOpacheBasamento.ContainsKey(ix) = True Then strutturaSACE.TEXT2 = istanzaSACE_2016.IDComboOpacheBasamento(ix)
                             If istanzaSACE_2016.IDComboOpacheBasamentoAltro.ContainsKey(ix) = True Then strutturaSACE.TEXT3 = istanzaSACE_2016.IDComboOpacheBasamentoAltro(ix)
                             struttureSACE.Add(strutturaSACE)
-                        Case clProprietaProgetto.E_TIPO_OPACA.solaioTerreno
+                        Case clProprietaProgetto.E_TIPO_OPACA.E_CASSONETTO
                             strutturaSACE = New APE_StrutturaSACE
                             strutturaSACE.TAG1 = 2
                             strutturaSACE.TEXT1 = ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Nome
@@ -233,13 +233,13 @@ Partial Public Class Attestato
                             struttureSACE.Add(strutturaSACE)
                     End Select
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.strutturaOpacaPreCalcolata
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                     ' Precalculated structures are grouped by their precalculated subtype in the
                     ' same way: outer wall, wall and ground slab go to vertical, ceiling and roof
                     ' go to roofs, and base goes to floors.
                     Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).TipoPrecalcolata
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.pareteEsterna
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                             strutturaSACE = New APE_StrutturaSACE
                             strutturaSACE.TAG1 = 2
                             strutturaSACE.TEXT1 = ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Nome
@@ -273,7 +273,7 @@ Partial Public Class Attestato
                             If istanzaSACE_2016.IDComboOpacheVerticaliAltro.ContainsKey(ix + 100000) = True Then strutturaSACE.TEXT3 = istanzaSACE_2016.IDComboOpacheVerticaliAltro(ix + 100000)
                             struttureSACE.Add(strutturaSACE)
 
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.basamento
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
 
                             strutturaSACE = New APE_StrutturaSACE
                             strutturaSACE.TAG1 = 4
@@ -283,7 +283,7 @@ Partial Public Class Attestato
                             If istanzaSACE_2016.IDComboOpacheBasamento.ContainsKey(ix + 100000) = True Then strutturaSACE.TEXT2 = istanzaSACE_2016.IDComboOpacheBasamento(ix + 100000)
                             If istanzaSACE_2016.IDComboOpacheBasamentoAltro.ContainsKey(ix + 100000) = True Then strutturaSACE.TEXT3 = istanzaSACE_2016.IDComboOpacheBasamentoAltro(ix + 100000)
                             struttureSACE.Add(strutturaSACE)
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.solaioTerreno
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_CASSONETTO
                             strutturaSACE = New APE_StrutturaSACE
                             strutturaSACE.TAG1 = 2
                             strutturaSACE.TEXT1 = ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Nome
@@ -294,7 +294,7 @@ Partial Public Class Attestato
                             struttureSACE.Add(strutturaSACE)
                     End Select
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.appoggioTerreno
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     strutturaSACE = New APE_StrutturaSACE
                     strutturaSACE.TAG1 = 4
                     strutturaSACE.TEXT1 = ClGlobal.prog.IstanzaProprieta.gb_Strutture(n).Nome

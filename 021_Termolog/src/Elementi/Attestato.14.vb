@@ -24,7 +24,7 @@ Partial Public Class Attestato
         ' fields unchanged rather than stopping the method.
         On Error Resume Next
 
-        Dim isITalia As Boolean = (prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.Italia)
+        Dim isITalia As Boolean = (prog.istanzaComune.IDRegione = Comune.E_ID_REGIONE.NonAssegnata)
 
 
         Dim unita As Termolog.Archivi.Edificio.UnitàImmobiliare
@@ -75,13 +75,13 @@ Partial Public Class Attestato
             End If
         Else
             If istanzaAPE.pagina1.Cen Then
-                prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO
+                prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO
             End If
             If istanzaAPE.pagina1.Aut Then
-                prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.ZONA_OMOGENEA
+                prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE
             End If
             If istanzaAPE.pagina1.Gup Then
-                prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.UI
+                prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA
             End If
 
         End If
@@ -91,7 +91,7 @@ Partial Public Class Attestato
         ' Last true flag wins, so "altro" overrides every other reason. If no flag is set,
         ' MotivoRilascio keeps its previous value, but the free text on the next line is always
         ' overwritten.
-        If istanzaAPE.pagina1.nuovaCostruzione Then prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.nuovo_edificio
+        If istanzaAPE.pagina1.nuovaCostruzione Then prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.Nuova_costruzione
         If istanzaAPE.pagina1.passaggioProp Then prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.passaggio_di_proprieta
         If istanzaAPE.pagina1.locazione Then prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.locazione
         If istanzaAPE.pagina1.ristruttImp Then prog.MotivoRilascio = clProgetto.E_MOTIVAZIONE_RILASCIO.ristrutturazione_importante
@@ -425,11 +425,11 @@ Partial Public Class Attestato
 
         'Pagina 4
         'tipo certificazione
-        If istanzaAPE.pagina4.Cert1 Then prog.TipoCertificatore = clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.PROGETTO
+        If istanzaAPE.pagina4.Cert1 Then prog.TipoCertificatore = clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.Ente_OrganismoPubblico
         ' As with the other checkbox groups, the last true flag wins, and none set keeps the
         ' previous type.
-        If istanzaAPE.pagina4.Cert2 Then prog.TipoCertificatore = clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.COLLAUDO
-        If istanzaAPE.pagina4.Cert3 Then prog.TipoCertificatore = clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.STATO_DI_FATTO
+        If istanzaAPE.pagina4.Cert2 Then prog.TipoCertificatore = clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.TecnicoAbilitato
+        If istanzaAPE.pagina4.Cert3 Then prog.TipoCertificatore = clProgetto.E_TIPOLOGIA_CERTIFICAZIONE.EnergyManager
 
         ' Only the first inspection's date is updated. A new inspection is created only when the
         ' list is empty and the form says at least one was carried out.
@@ -437,7 +437,7 @@ Partial Public Class Attestato
             unita.Dati_Aggiuntivi.Sopralluoghi.Item(0).Data = istanzaAPE.pagina4.dataSopralluogo
         Else
             If istanzaAPE.pagina4.Legge90_EseguitoAlmenoUnSopralluogo Then
-                unita.Dati_Aggiuntivi.Sopralluoghi.Add(New clSopralluogo("Sopralluogo", clSopralluogo.E_TIPO_SOPRALLUOGO.Attestazione))
+                unita.Dati_Aggiuntivi.Sopralluoghi.Add(New clSopralluogo("Sopralluogo", clSopralluogo.E_TIPO_SOPRALLUOGO.RILEVAZIONE_DATI_EDIFICIO))
                 unita.Dati_Aggiuntivi.Sopralluoghi.Item(0).Data = istanzaAPE.pagina4.dataSopralluogo
             End If
         End If

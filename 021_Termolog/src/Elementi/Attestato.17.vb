@@ -126,28 +126,28 @@ Namespace Elementi
                 gsi_clone.generatori_DB = gsi.generatori_DB
                 gsi_clone.generatori_XML = gsi.generatori_XML
                 Select Case gsi_clone.Servizio
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Produzione_ACS_INSTANT
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         ' An instantaneous plant qualifies when either its heating or its
                         ' hot-water system is in scope. It is always keyed by its heating system
                         ' GUID.
                         If GUID_SISTEMA_H_Assente.Contains(gsi.GUID_SI_H) Or GUID_SISTEMA_W_Assente.Contains(gsi.GUID_SI_W) Then
                             dictSistemiW_Istantanei.Add(gsi.GUID_SI_H, gsi)
                         End If
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         If GUID_SISTEMA_H_Assente.Contains(gsi_clone.GUID_SI_H) Then
                             dictSistemiH.Add(gsi_clone.GUID_SI_H, gsi_clone)
                         End If
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS_e_Riscaldamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                         'nulla
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         If GUID_SISTEMA_W_Assente.Contains(gsi_clone.GUID_SI_W) Then
                             dictSistemiW.Add(gsi_clone.GUID_SI_W, gsi_clone)
                         End If
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         If GUID_SISTEMA_C_Assente.Contains(gsi.GUID_SI_C) Then
                             dictSistemiC.Add(gsi.GUID_SI_C, gsi)
                         End If
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento_e_ACS
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                         'calcolo raevlarix non predisposto
                 End Select
             Next
@@ -590,10 +590,10 @@ Namespace Elementi
                         Dim GUIDPDC As String = ""
                         If Not (ClGlobal.edificio.CentraliTermiche(i).generatori_DB.Count < j) Then GUIDPDC = ClGlobal.edificio.CentraliTermiche(i).generatori_DB(j).GUIDPDCReversibile
                         Select Case ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).categoria
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.BIOMASSA
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 tabella.fer.Add(New TabellaImpiantiRiscJSON(ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).GUID_XML, ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).GUID_appartenenza, 3, "Biomassa", ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).AnnoInstallazione, ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).AnnoManutenzione, ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).CodiceCatastoRegionaleImpiantiTermici, "", Format(ClGlobal.edificio.CentraliTermiche(i).generatori_XML(j).Pn(False, False), "#,##0.00"), True, True, False, GUIDPDC))
                                 numFer += 1
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_CALORE_ASSORBIMENTO
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                 ' DettagliImpianto.CentraliTermiche is read with the same indexes
                                 ' i and j as ClGlobal.edificio.CentraliTermiche, so its plants and
                                 ' generators must line up one to one. A heat pump becomes a
@@ -658,7 +658,7 @@ Namespace Elementi
                 Else
                     Dim pnGEN As Double = 0
                     Dim zona_tmp As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-                    zona_tmp.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.TUTTE_ZONE_ATTIVE, ClGlobal.edificio, String.Empty, False, False, False)
+                    zona_tmp.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, String.Empty, False, False, False)
 
                     For i As Integer = 0 To ClGlobal.edificio.CentraliTermiche.Count - 1
                         If interoEdificio OrElse ClGlobal.edificio.CentraliTermiche(i).ServeUI(GUID, zona_tmp) Then

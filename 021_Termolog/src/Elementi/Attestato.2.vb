@@ -62,13 +62,13 @@ Partial Public Class Attestato
             ' A plant with HW_senza_priorità feeds both heating and hot water. A plant with
             ' HW_con_priorità_per_ACS goes to heating only. Other services are ignored.
             Select Case CT.Servizio
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW_con_priorità_per_ACS
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     COLLEZIONE_CT_H.Add(CT)
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_raffrescamento
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     COLLEZIONE_CT_C.Add(CT)
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.solo_ACS
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     COLLEZIONE_CT_W.Add(CT)
-                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW_senza_priorità
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     COLLEZIONE_CT_H.Add(CT)
                     COLLEZIONE_CT_W.Add(CT)
 

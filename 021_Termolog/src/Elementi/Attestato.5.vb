@@ -112,7 +112,7 @@ Partial Public Class Attestato
         ' Zones are loaded for the whole building and filtered per unit inside the loop. They are
         ' released after the loop, so every field that uses them must be handled within it.
         ZoneRiscaldate = New clCollezione_ZoneRiscaldate(prog, folderTemp, False)
-        ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Edificio, edificio, "", False, False, False)
+        ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, edificio, "", False, False, False)
         ZoneRiscaldate.Strippa()
 
         'mod 06/04/2021 [vr = "2"]

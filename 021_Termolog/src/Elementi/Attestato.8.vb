@@ -145,15 +145,15 @@ Partial Public Class Attestato
                     campoX.Text = " "
                     ' The blank set above is overwritten here. Only the box for the chosen
                     ' certificate subject gets "X".
-                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.CENSIMENTO Then campoX.Text = "X" Else campoX.Text = " "
+                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO Then campoX.Text = "X" Else campoX.Text = " "
 
                 Case "Aut".ToUpper
                     'nc
                     campoX.Text = " "
-                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.AUTODICHIARAZIONE Then campoX.Text = "X" Else campoX.Text = " "
+                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE Then campoX.Text = "X" Else campoX.Text = " "
                 Case "GUP"
                     campoX.Text = ""
-                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.ATTESTATO_GUP Then campoX.Text = "X" Else campoX.Text = " "
+                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA Then campoX.Text = "X" Else campoX.Text = " "
 
                 Case "FontiEnergetiche_Consumi".ToUpper
                     campoX.Text = ""

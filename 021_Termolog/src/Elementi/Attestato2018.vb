@@ -564,20 +564,20 @@ Namespace Elementi
                 risultato.emsC = risultati_2013.Eta_g_C_nren.ToString("N3")
                 ' Hot water values are written for residential buildings and for any building with
                 ' a hot water system. Otherwise they stay unset.
-                If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
+                If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
                     risultato.emsW = risultati_2013.Eta_g_W_nren.ToString("N3")
                 End If
             Else
                 risultato.emsH = risultati_2013.Eta_g_H_tot.ToString("N3")
                 risultato.emsC = risultati_2013.Eta_g_C_tot.ToString("N3")
-                If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
+                If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
                     risultato.emsW = risultati_2013.Eta_g_W_tot.ToString("N3")
                 End If
             End If
             risultato.eprenH = risultati_2013.Ep_H_ren.ToString("N2") & qsym
             ' Cooling values are written only when the building has summer climatisation.
             If risultati_2013.HaClimatizzazioneEstiva(ClGlobal.prog) Then risultato.eprenC = risultati_2013.Ep_C_ren.ToString("N2") & qsym
-            If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
+            If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
                 risultato.eprenW = risultati_2013.Ep_W_ren.ToString("N2") & qsym
             End If
             If Not ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
@@ -587,16 +587,16 @@ Namespace Elementi
             ' Lighting and transport values apply only to non-residential buildings. They also
             ' require the system to be present, judged both by the project flag and by the
             ' computed absence test.
-            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) AndAlso (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 AndAlso Not risultati_2013.boolILLassente(ClGlobal.edificio, ClGlobal.prog)) Then
+            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) AndAlso (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 AndAlso Not risultati_2013.boolILLassente(ClGlobal.edificio, ClGlobal.prog)) Then
                 risultato.eprenL = risultati_2013.Ep_L_ren.ToString("N2") & qsym
             End If
-            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) AndAlso (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 AndAlso Not risultati_2013.boolTRAassente(ClGlobal.edificio, ClGlobal.prog)) Then
+            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) AndAlso (Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 AndAlso Not risultati_2013.boolTRAassente(ClGlobal.edificio, ClGlobal.prog)) Then
                 risultato.eprenT = risultati_2013.Ep_T_ren.ToString("N2") & " kWh/m²anno"
             End If
 
             risultato.epnrenH = risultati_2013.Ep_H_nren.ToString("N2") & qsym
             If risultati_2013.HaClimatizzazioneEstiva(ClGlobal.prog) Then risultato.epnrenC = risultati_2013.Ep_C_nren.ToString("N2") & qsym
-            If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
+            If risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) OrElse Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
                 risultato.epnrenW = risultati_2013.Ep_W_nren.ToString("N2") & qsym
             End If
 
@@ -605,11 +605,11 @@ Namespace Elementi
                 risultato.epnrenV = risultati_2013.Ep_V_nren.ToString("N2") & qsym
             End If
 
-            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 AndAlso Not risultati_2013.boolILLassente(ClGlobal.edificio, ClGlobal.prog) Then
+            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 AndAlso Not risultati_2013.boolILLassente(ClGlobal.edificio, ClGlobal.prog) Then
                 risultato.epnrenL = risultati_2013.Ep_L_nren.ToString("N2") & qsym
             End If
 
-            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 AndAlso Not risultati_2013.boolTRAassente(ClGlobal.edificio, ClGlobal.prog) Then
+            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) AndAlso Not ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 AndAlso Not risultati_2013.boolTRAassente(ClGlobal.edificio, ClGlobal.prog) Then
                 risultato.epnrenT = risultati_2013.Ep_T_nren.ToString("N2") & " kWh/m²anno"
             End If
 
@@ -630,7 +630,7 @@ Namespace Elementi
 
             ' The lighting row follows the same conditions as its primary energy values, so the
             ' table and the indicators agree.
-            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO._2015) AndAlso
+            If Not risultati_2013.E_Residenziale(True, ClGlobal.prog.Decreto = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX) AndAlso
                 Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 AndAlso Not risultati_2013.boolILLassente(ClGlobal.edificio, ClGlobal.prog) Then
                 risultato.ill = New List(Of TabellaImpiantiRiscJSON)
                 ' PotIll is divided by 1000 before display, for example 2500 gives "2.50" with

@@ -249,7 +249,7 @@ Namespace Elementi
             ' The envelope is calculated only when either collection is missing. The result is
             ' kept in the public fields, so later calls reuse it.
             If ZR Is Nothing OrElse ZNR Is Nothing Then
-                Dim INV As clInvolucro = CalcolaInvolucro(Edificio.GUID, Archivi.ClGlobal.E_QUANTO_CALCOLO.Edificio, Edificio, progettoCorrente, FolderTemp)
+                Dim INV As clInvolucro = CalcolaInvolucro(Edificio.GUID, Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Edificio, progettoCorrente, FolderTemp)
                 ZR = INV.ZoneRiscaldate_INV
                 ZNR = INV.ZoneNON_e_SerreSolari_INV
             End If
@@ -299,7 +299,7 @@ Namespace Elementi
             Dim tabella As TXTextControl.Table
             Dim riga As Integer = 0
 
-            Dim EspV_i As New ElencoStrutturePerVerifica(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.ExLegge90, "", ElencoStrutturePerVerifica.E_COSA_VERIFICO.Tutto, Edificio, progettoCorrente, folderTemp)
+            Dim EspV_i As New ElencoStrutturePerVerifica(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, "", ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, Edificio, progettoCorrente, folderTemp)
             EspV_i.StoCompilandoRelazioneIsolamento = True
 
             If ZR Is Nothing OrElse ZNR Is Nothing Then
@@ -354,7 +354,7 @@ Namespace Elementi
                         ' Only the vertical entries of the shared inertia list go into this table;
                         ' the horizontal ones go into the table of the next field.
                         If EspV_i.VerificaInerziaTermica_Opache.Count > 0 Then
-                            cont = EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.Verticale).Count
+                            cont = EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.Verticali_Opache).Count
                         End If
 
                         If cont > 0 Then
@@ -363,7 +363,7 @@ Namespace Elementi
                                 tabella.Rows.Add(TableAddPosition.After, cont - 1)
                             End If
 
-                            For Each verifica In EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.Verticale)
+                            For Each verifica In EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.Verticali_Opache)
                                 VerificaInerziaTermica_VerticaliOpache_AggiungiRiga(txText, tabella, riga, verifica)
                                 riga += 1
                             Next
@@ -386,7 +386,7 @@ Namespace Elementi
                         Dim cont As Integer = 0
 
                         If EspV_i.VerificaInerziaTermica_Opache.Count > 0 Then
-                            cont = EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.OrizzontaleInclinata).Count
+                            cont = EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.Inclinate_Orizzontali_Opache).Count
                         End If
 
                         If cont > 0 Then
@@ -396,7 +396,7 @@ Namespace Elementi
                             End If
 
 
-                            For Each verifica In EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.OrizzontaleInclinata)
+                            For Each verifica In EspV_i.VerificaInerziaTermica_Opache.Where(Function(x) x.tipoOpaca = Archivi.E_TIPOOPACA_INERZIATERMICA.Inclinate_Orizzontali_Opache)
                                 VerificaInerziaTermica_OrizzontaliInclinateOpache_AggiungiRiga(txText, tabella, riga, verifica)
                                 riga += 1
                             Next
@@ -641,7 +641,7 @@ Namespace Elementi
                             End If
 
 
-                            For Each ponte In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico)
+                            For Each ponte In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE)
                                 VerificaInerziaTermica_PontiTermici_AggiungiRiga(txText, tabella, riga, ponte)
                                 riga += 1
                             Next
@@ -1134,7 +1134,7 @@ Namespace Elementi
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, nRiga, 4, Format(disp.e, "#,##0.00"))
             txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
 
-            If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PonteTermico Then
+            If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, nRiga, 5, "-")
             Else
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, nRiga, 5, Format(disp.AreaNetta, "#,##0.00"))
@@ -2290,7 +2290,7 @@ Namespace Elementi
                 ' Centralised heating gives one instance for the whole building, computed with
                 ' E_QUANTO_CALCOLO.Edificio. The chapters then call their per-system fill once,
                 ' with Edificio.GUID.
-                istanzaProgetto = New clCalcoloProgetto(Edificio.GUID, Edificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.Edificio, Nothing, Nothing)
+                istanzaProgetto = New clCalcoloProgetto(Edificio.GUID, Edificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Nothing, Nothing)
                 istanzaProgetto.mostraStato = False
 
                 ' If Calcola raises, On Error Resume Next carries on and the instance is still
@@ -2307,7 +2307,7 @@ Namespace Elementi
 
                     ' One instance per UnitàImmobiliare, matching the loops over
                     ' Edificio.UnitàImmobiliari in every chapter.
-                    istanzaProgetto = New clCalcoloProgetto(UI.GUID, Edificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.UnitàImmobiliare, Nothing, Nothing)
+                    istanzaProgetto = New clCalcoloProgetto(UI.GUID, Edificio, progettoCorrente, FolderTemp, Archivi.ClGlobal.E_QUANTO_CALCOLO.Una_Unita_Immobiliare, Nothing, Nothing)
                     istanzaProgetto.mostraStato = False
 
                     istanzaProgetto.Calcola()

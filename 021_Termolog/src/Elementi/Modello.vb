@@ -67,7 +67,7 @@ Public Class Modello
             ' The envelope is calculated on first use and then cached for the life of this
             ' instance. Every chapter in one run sees the same zones, and a second print with the
             ' same instance does not recalculate. Only the envelope part is calculated.
-            If istanzaINVOLUCRO Is Nothing Then istanzaINVOLUCRO = mdRisultati11300.CalcolaInvolucro(edi.GUID, ClGlobal.E_QUANTO_CALCOLO.SOLO_INVOLUCRO, edi, progetto, progetto.folderTemp)
+            If istanzaINVOLUCRO Is Nothing Then istanzaINVOLUCRO = mdRisultati11300.CalcolaInvolucro(edi.GUID, ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, edi, progetto, progetto.folderTemp)
             Return istanzaINVOLUCRO
         End Get
     End Property
@@ -147,13 +147,13 @@ Public Class Modello
                 ' Indexes 5 to 7 print the same plant template once per service, as three separate
                 ' chapters.
                 Case 5 '"05 Impianto" - H
-                    Lstnamefiles.Add(Stampa_Impianto(clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO))
+                    Lstnamefiles.Add(Stampa_Impianto(clDati.E_SINGOLO_SERVIZIO.H))
 
                 Case 6 '"05 Impianto" - W
-                    Lstnamefiles.Add(Stampa_Impianto(clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN))
+                    Lstnamefiles.Add(Stampa_Impianto(clDati.E_SINGOLO_SERVIZIO.W))
 
                 Case 7 '"05 Impianto"- C
-                    Lstnamefiles.Add(Stampa_Impianto(clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO))
+                    Lstnamefiles.Add(Stampa_Impianto(clDati.E_SINGOLO_SERVIZIO.C))
 
                 Case 8 '"06 Solare fotovoltaico"
                     Lstnamefiles.Add(Stampa_Solare)
@@ -675,7 +675,7 @@ Public Class Modello
 
                         ' Each column reports whether the room's ventilation for that service is
                         ' mechanical. Anything else prints "Naturale".
-                        _Tipologia = IIf(Zona.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ricambi).boolVentilazioneMeccanica, "Meccanica", "Naturale")
+                        _Tipologia = IIf(Zona.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento).boolVentilazioneMeccanica, "Meccanica", "Naturale")
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 2, _Tipologia)
                         txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
 
@@ -683,7 +683,7 @@ Public Class Modello
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 3, _Tipologia)
                         txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
 
-                        _Tipologia = IIf(Zona.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Notturno).boolVentilazioneMeccanica, "Meccanica", "Naturale")
+                        _Tipologia = IIf(Zona.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione).boolVentilazioneMeccanica, "Meccanica", "Naturale")
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 4, _Tipologia)
                         txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
                         nRow += 1
@@ -753,7 +753,7 @@ Public Class Modello
 
                         ' Only a heated adjacent zone has a classification code. Every other kind
                         ' prints "-".
-                        If ZNR.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Riscaldata Then
+                        If ZNR.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.EDIFICIO_RISCALDATO_CONFINANTE Then
                             TEMP_CLASSIFICAZIONE_Zona_Confinante = clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(ZNR.Classificazione)
                         End If
 
@@ -768,7 +768,7 @@ Public Class Modello
                         ' Volume and air changes are printed only for solar greenhouses, or for
                         ' unheated zones when the project uses the analytic method for adjacent
                         ' zones. Otherwise "-".
-                        If (ZNR.EUnaSerraSolare OrElse (ZNR.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Non_Riscaldata AndAlso progetto.boolAnalitico_ZoneConfinanti)) Then
+                        If (ZNR.EUnaSerraSolare OrElse (ZNR.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA AndAlso progetto.boolAnalitico_ZoneConfinanti)) Then
                             TEMP_VOLUME_zona_confinante = ZNR.VolumeNetto.ToString("N2")
                         End If
 
@@ -777,7 +777,7 @@ Public Class Modello
 
                         Dim TEMP_Ricambia_Aria_zona_confinante As String = "-"
 
-                        If (ZNR.EUnaSerraSolare OrElse (ZNR.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.Non_Riscaldata AndAlso progetto.boolAnalitico_ZoneConfinanti)) Then
+                        If (ZNR.EUnaSerraSolare OrElse (ZNR.TipoZNRindex = Archivi.Edificio.clZonaConfinante.ENUM_Tipo_ZonaConfinante.ZONA_NON_RISCALDATA AndAlso progetto.boolAnalitico_ZoneConfinanti)) Then
                             TEMP_Ricambia_Aria_zona_confinante = ZNR.RicambiAria.ToString("N2")
                         End If
 
@@ -1010,13 +1010,13 @@ Public Class Modello
 
         If lbl IsNot Nothing Then
             Select Case servizio
-                Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.H
                     lbl.Text = nomeStampa & " - Impianto climatizzazione invernale"
 
-                Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                Case clDati.E_SINGOLO_SERVIZIO.W
                     lbl.Text = nomeStampa & " - Impianto acqua calda sanitaria"
 
-                Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                Case clDati.E_SINGOLO_SERVIZIO.C
                     lbl.Text = nomeStampa & " - Impianto climatizzazione estiva"
 
             End Select
@@ -1035,13 +1035,13 @@ Public Class Modello
         ' three chapters do not overwrite each other.
         Dim nomeFile As String = String.Empty
         Select Case servizio
-            Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H
                 nomeFile = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "Relazionemodello_impiantoH.doc")
 
-            Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+            Case clDati.E_SINGOLO_SERVIZIO.W
                 nomeFile = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "Relazionemodello_impiantoW.doc")
 
-            Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.C
                 nomeFile = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "Relazionemodello_impiantoC.doc")
 
         End Select
@@ -1059,13 +1059,13 @@ Public Class Modello
 
                 Case "Qualeservizio".ToUpper
                     Select Case servizio
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             txfCurrent.Text = "climatizzazione invernale".ToUpper
 
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             txfCurrent.Text = "acqua calda sanitaria".ToUpper
 
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             txfCurrent.Text = "climatizzazione estiva".ToUpper
 
                     End Select
@@ -1075,7 +1075,7 @@ Public Class Modello
 
                     ' The absence flag of the service being printed wins: the placeholder reads
                     ' "SERVIZIO ASSENTE" and no per-unit blocks are added.
-                    If (servizio = clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO AndAlso progetto.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (servizio = clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN AndAlso progetto.EdificioNonDotatoDiImpianto_ACS_2013) OrElse (servizio = clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO AndAlso progetto.EdificioNonDotatoDiImpianto_RAFF_2013) Then
+                    If (servizio = clDati.E_SINGOLO_SERVIZIO.H AndAlso progetto.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (servizio = clDati.E_SINGOLO_SERVIZIO.W AndAlso progetto.EdificioNonDotatoDiImpianto_ACS_2013) OrElse (servizio = clDati.E_SINGOLO_SERVIZIO.C AndAlso progetto.EdificioNonDotatoDiImpianto_RAFF_2013) Then
                         txfCurrent.Text = "Servizio assente".ToUpper
                         Continue Do
                     End If
@@ -1120,13 +1120,13 @@ Public Class Modello
         ' One routine fills plant, ventilation and lighting blocks. Only the loaded template
         ' differs, and each field name below is filled only if the loaded template contains it.
         Select Case servizio
-            Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO, clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN, clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+            Case clDati.E_SINGOLO_SERVIZIO.H, clDati.E_SINGOLO_SERVIZIO.W, clDati.E_SINGOLO_SERVIZIO.C
                 txText.Selection.Load(nomeTemplate_impianti_generatori, StreamType.InternalUnicodeFormat, ls)
-            Case clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE
+            Case clDati.E_SINGOLO_SERVIZIO.V
                 txText.Selection.Load(nomeTemplate_ventilazione_unita, StreamType.InternalUnicodeFormat, ls)
-            Case clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case clDati.E_SINGOLO_SERVIZIO.L
                 txText.Selection.Load(nomeTemplate_illuminazione_unita, StreamType.InternalUnicodeFormat, ls)
-            Case clDati.E_SINGOLO_SERVIZIO.TRASPORTO
+            Case clDati.E_SINGOLO_SERVIZIO.T
         End Select
 
 
@@ -1149,7 +1149,7 @@ Public Class Modello
                     Dim _caratteristicheGeneratore As New List(Of String)
 
                     Select Case servizio
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
 
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
@@ -1179,7 +1179,7 @@ Public Class Modello
                                 Next
 
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1199,7 +1199,7 @@ Public Class Modello
                                     Next
                                 Next
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1256,7 +1256,7 @@ Public Class Modello
                     Dim _elencoEmettitori As New List(Of String)
 
                     Select Case servizio
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1267,7 +1267,7 @@ Public Class Modello
                                     _elencoEmettitori.Add(ZR.Descrizione & "|" & rmf.Stampa_Emissione_TerminaleErogazione & "|" & rmf.PotenzaEmissione(edi, progetto, False).ToString("N2") & "|" & rmf.Stampa_Regolazione_Tipo)
                                 Next
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1277,7 +1277,7 @@ Public Class Modello
                                     _elencoEmettitori.Add(ZR.Descrizione & "|" & "-" & "|" & "-" & "|" & "-")
                                 Next
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1320,7 +1320,7 @@ Public Class Modello
                     Dim _elenco As New List(Of String)
 
                     Select Case servizio
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1337,7 +1337,7 @@ Public Class Modello
                                 Next
                             Next
 
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1351,7 +1351,7 @@ Public Class Modello
                                 Next
                             Next
 
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1400,7 +1400,7 @@ Public Class Modello
                     Dim _elencoSIanalitici As New List(Of String)
                     Dim _elencoTubi As New List(Of String)
                     Select Case servizio
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1426,17 +1426,17 @@ Public Class Modello
                                     ' Pipes tied to a specific zone and branch are collected for
                                     ' every branch, so each zone lists its own utility, tertiary
                                     ' and secondary runs.
-                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.HEATING, ZR.Id, rmf.GUID)
+                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.H, ZR.Id, rmf.GUID)
                                         ' Utility pipes print "-" in the U column. Tertiary and
                                         ' secondary pipes print their U with three decimals.
                                         _elencoTubi.Add(tub.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_H.Tipologia) & " [Utenza]|" & tub.Lunghezza.ToString("N1") & "|" & clTubazione.E_Disposizione_2013_DaEnum_aString(tub.Disposizione_2013) & "|" & "-")
                                     Next
 
-                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.HEATING, ZR.Id, rmf.GUID)
+                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.H, ZR.Id, rmf.GUID)
                                         _elencoTubi.Add(tub.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_H.Tipologia) & " [Terziario]|" & tub.Lunghezza.ToString("N1") & "|" & clTubazione.E_Disposizione_2013_DaEnum_aString(tub.Disposizione_2013) & "|" & tub.OUT.U(0).ToString("N3"))
                                     Next
 
-                                    For Each tub_aria As Archivi.clTubazione_Aria In edi.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.HEATING, ZR.Id, rmf.GUID, False)
+                                    For Each tub_aria As Archivi.clTubazione_Aria In edi.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.H, ZR.Id, rmf.GUID, False)
                                         _elencoTubi.Add(tub_aria.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_H.Tipologia) & " [Secondario]|" & tub_aria.Lunghezza.ToString("N1") & "|" & clTubazione_Aria.E_Disposizione_DaEnum_aString(tub_aria.Disposizione) & "|" & tub_aria.U.ToString("N3"))
                                     Next
 
@@ -1444,7 +1444,7 @@ Public Class Modello
                                 Next
                             Next
 
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1461,17 +1461,17 @@ Public Class Modello
                                         Next
                                     End If
 
-                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.WATER_HEATING, ZR.Id, rmf.GUID)
+                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.W, ZR.Id, rmf.GUID)
                                         _elencoTubi.Add(tub.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_W.Tipologia) & " [Utenza]|" & tub.Lunghezza.ToString("N1") & "|" & clTubazione.E_Disposizione_2013_DaEnum_aString(tub.Disposizione_2013) & "|" & "-")
                                     Next
 
-                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.WATER_HEATING, ZR.Id, rmf.GUID)
+                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.W, ZR.Id, rmf.GUID)
                                         _elencoTubi.Add(tub.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_W.Tipologia) & " [Terziario]|" & tub.Lunghezza.ToString("N1") & "|" & clTubazione.E_Disposizione_2013_DaEnum_aString(tub.Disposizione_2013) & "|" & tub.OUT.U(0).ToString("N3"))
                                     Next
 
                                 Next
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1493,15 +1493,15 @@ Public Class Modello
 
                                     End If
 
-                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.COOLING, ZR.Id, rmf.GUID)
+                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, ZR.Id, rmf.GUID)
                                         _elencoTubi.Add(tub.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_C.Tipologia) & " [Utenza]|" & tub.Lunghezza.ToString("N1") & "|" & clTubazione.E_Disposizione_2013_DaEnum_aString(tub.Disposizione_2013) & "|" & "-")
                                     Next
 
-                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.COOLING, ZR.Id, rmf.GUID)
+                                    For Each tub As Archivi.clTubazione In edi.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, ZR.Id, rmf.GUID)
                                         _elencoTubi.Add(tub.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_C.Tipologia) & " [Terziario]|" & tub.Lunghezza.ToString("N1") & "|" & clTubazione.E_Disposizione_2013_DaEnum_aString(tub.Disposizione_2013) & "|" & tub.OUT.U(0).ToString("N3"))
                                     Next
 
-                                    For Each tub_aria As Archivi.clTubazione_Aria In edi.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.COOLING, ZR.Id, rmf.GUID, False)
+                                    For Each tub_aria As Archivi.clTubazione_Aria In edi.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(ClGlobal.E_SERVIZIO.C, ZR.Id, rmf.GUID, False)
                                         _elencoTubi.Add(tub_aria.Descrizione & "|" & Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(si_C.Tipologia) & " [Secondario]|" & tub_aria.Lunghezza.ToString("N1") & "|" & clTubazione_Aria.E_Disposizione_DaEnum_aString(tub_aria.Disposizione) & "|" & tub_aria.U.ToString("N3"))
                                     Next
 
@@ -1548,7 +1548,7 @@ Public Class Modello
                     Dim _elencoAccumuli As New List(Of String)
 
                     Select Case servizio
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.H
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1558,14 +1558,14 @@ Public Class Modello
                                     If _elencoSIanalitici.Contains(rmf.GUID_SI) Then Continue For
                                     _elencoSIanalitici.Add(rmf.GUID_SI)
 
-                                    For Each accumulo As Archivi.cl_Accumulo In edi.Get_Accumuli_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RISCALDAMENTO, rmf.GUID_SI, "STATODIFATTO")
+                                    For Each accumulo As Archivi.cl_Accumulo In edi.Get_Accumuli_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.H, rmf.GUID_SI, "STATODIFATTO")
                                         _elencoAccumuli.Add(accumulo.Nome & "|" & accumulo.VolumeAccumulo.ToString("N1") & "|" & Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(accumulo.Ubicazione_2013) & "|" & accumulo.Kboll.ToString("N2"))
                                     Next
                                 Next
 
                             Next
 
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN
+                        Case clDati.E_SINGOLO_SERVIZIO.W
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1573,12 +1573,12 @@ Public Class Modello
                                     If _elencoSIanalitici.Contains(rmf.GUID_SI) Then Continue For
                                     _elencoSIanalitici.Add(rmf.GUID_SI)
 
-                                    For Each accumulo As Archivi.cl_Accumulo In edi.Get_Accumuli_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.IMPIANTO_ACQUA_CALDA_SAN, rmf.GUID_SI, "STATODIFATTO")
+                                    For Each accumulo As Archivi.cl_Accumulo In edi.Get_Accumuli_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.W, rmf.GUID_SI, "STATODIFATTO")
                                         _elencoAccumuli.Add(accumulo.Nome & "|" & accumulo.VolumeAccumulo.ToString("N1") & "|" & Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(accumulo.Ubicazione_2013) & "|" & accumulo.Kboll.ToString("N2"))
                                     Next
                                 Next
                             Next
-                        Case clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO
+                        Case clDati.E_SINGOLO_SERVIZIO.C
                             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In Involucro.ZoneRiscaldate_INV
                                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
@@ -1586,7 +1586,7 @@ Public Class Modello
                                     If _elencoSIanalitici.Contains(rmf.GUID_SI) Then Continue For
                                     _elencoSIanalitici.Add(rmf.GUID_SI)
 
-                                    For Each accumulo As Archivi.cl_Accumulo In edi.Get_Accumuli_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.IMPIANTO_RAFFRESCAMENTO, rmf.GUID_SI, "STATODIFATTO")
+                                    For Each accumulo As Archivi.cl_Accumulo In edi.Get_Accumuli_di_SistemaImpiantistico(clDati.E_SINGOLO_SERVIZIO.C, rmf.GUID_SI, "STATODIFATTO")
                                         _elencoAccumuli.Add(accumulo.Nome & "|" & accumulo.VolumeAccumulo.ToString("N1") & "|" & Archivi.cl_Accumulo.DaEnumAString_Ubicazione_2013(accumulo.Ubicazione_2013) & "|" & accumulo.Kboll.ToString("N2"))
                                     Next
                                 Next
@@ -1645,7 +1645,7 @@ Public Class Modello
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 1, ZR.Descrizione & " - " & ZR.collLocali(ii).Descrizione)
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
 
-                                _Aux = ZR.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ricambi).Waux.ToString("N2")
+                                _Aux = ZR.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Riscaldamento).Waux.ToString("N2")
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 2, _Aux)
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
 
@@ -1653,7 +1653,7 @@ Public Class Modello
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 3, _Aux)
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
 
-                                _Aux = ZR.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Notturno).Waux.ToString("N2")
+                                _Aux = ZR.collLocali(ii).collVentilazione_Servizi.FindBy_Servizio(Archivi.Edificio.clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Ventilazione).Waux.ToString("N2")
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, m_Table, nRow, 4, _Aux)
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
 
@@ -1846,7 +1846,7 @@ Public Class Modello
                     If File.Exists(_nomeTemplate_vent_unita) = False Then Continue Do
 
                     For x As Integer = 0 To edi.UnitàImmobiliari.Count - 1
-                        SostituisciCampi_Impianto(edi.UnitàImmobiliari(x), clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE, txText)
+                        SostituisciCampi_Impianto(edi.UnitàImmobiliari(x), clDati.E_SINGOLO_SERVIZIO.V, txText)
                     Next
 
                 Case "Relazionemodello_06_ventilazione_UTA".ToUpper
@@ -1975,7 +1975,7 @@ Public Class Modello
 
                     ' One lighting block per unit, filled through the shared plant routine.
                     For x As Integer = 0 To edi.UnitàImmobiliari.Count - 1
-                        SostituisciCampi_Impianto(edi.UnitàImmobiliari(x), clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE, txText)
+                        SostituisciCampi_Impianto(edi.UnitàImmobiliari(x), clDati.E_SINGOLO_SERVIZIO.L, txText)
                     Next
 
             End Select
@@ -2168,7 +2168,7 @@ Public Class Modello
                 Case "Inclinazione".ToUpper
                     ' A horizontal walkway has no inclination, so "-" is printed instead of the
                     ' angle.
-                    txfCurrent.Text = IIf(scala.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.ORIZZONTALE, "-", scala.alfa.ToString("N1"))
+                    txfCurrent.Text = IIf(scala.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, "-", scala.alfa.ToString("N1"))
 
                 Case "Npasseggeri".ToUpper
                     txfCurrent.Text = scala.N.ToString("N2")

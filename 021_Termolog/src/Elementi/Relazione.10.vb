@@ -90,13 +90,13 @@ Partial Public Class Relazione
 
 						' Any other type leaves the field as the template has it.
 						Select Case si
-							Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+							Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
 								textField.Text = "Acqua"
 
-							Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria
+							Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
 								textField.Text = "Aria"
 
-							Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ACS_Ibrido
+							Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
 								textField.Text = "-"
 
 						End Select
@@ -155,7 +155,7 @@ Partial Public Class Relazione
 						' the field as the template has it under Metodo_2013 and empty under
 						' Metodo_2012.
 						Select Case modalita
-							Case clProgetto.METODO_DI_CALCOLO.Metodo_2012
+							Case clProgetto.METODO_DI_CALCOLO.Semplificato
 								Dim ubicazione As String = ""
 
 								Select Case gen.cmbF2
@@ -166,7 +166,7 @@ Partial Public Class Relazione
 								End Select
 								textField.Text = ubicazione
 
-							Case clProgetto.METODO_DI_CALCOLO.Metodo_2013
+							Case clProgetto.METODO_DI_CALCOLO.Analitico_B2
 								Select Case gen.cmbUbicazioneGeneratore
 									Case 0 '' esterno
 										textField.Text = "All'esterno"
@@ -175,7 +175,7 @@ Partial Public Class Relazione
 									Case 2
 										textField.Text = "All'interno"
 								End Select
-							Case clProgetto.METODO_DI_CALCOLO.Metodo_UNI11300
+							Case clProgetto.METODO_DI_CALCOLO.Analitico_B3
 								textField.Text = ""
 						End Select
 

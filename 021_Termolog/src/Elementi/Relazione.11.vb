@@ -57,7 +57,7 @@ Partial Public Class Relazione
 
         ' The fields shared by all generators are filled first, starting from the same insertion
         ' point. The loop below only handles the cooling heat-pump fields.
-        SostituisciCampi_Generatore_Generico_2014(selectionStart, E_SINGOLO_SERVIZIO.Raffrescamento, risultati_2013, PompaC, gen_CALCOLO_2013)
+        SostituisciCampi_Generatore_Generico_2014(selectionStart, E_SINGOLO_SERVIZIO.C, risultati_2013, PompaC, gen_CALCOLO_2013)
 
         'replace field code
         For Each fld As ApplicationField In Me.txText.ApplicationFields
@@ -106,34 +106,34 @@ Partial Public Class Relazione
                 ' 25%. Categories other than EER and GUE leave the field as it was.
                 Case "PompaC_EER_25".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_EER
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             fld.Text = PompaC.RAFF_EER(3)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_GUE
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             fld.Text = "-"
 
                     End Select
 
                 Case "PompaC_EER_50".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_EER
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             fld.Text = PompaC.RAFF_EER(2)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_GUE
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             fld.Text = "-"
                     End Select
 
                 Case "PompaC_EER_75".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_EER
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             fld.Text = PompaC.RAFF_EER(1)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_GUE
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             fld.Text = "-"
                     End Select
 
                 Case "PompaC_EER_100".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_EER
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             fld.Text = PompaC.RAFF_EER(0)
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_GUE
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             fld.Text = "-"
                     End Select
 
@@ -153,9 +153,9 @@ Partial Public Class Relazione
                 ' mirrors the EER fields, which do the opposite.
                 Case "PompaC_GUE".ToUpper
                     Select Case PompaC.categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_GUE
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             fld.Text = Format(PompaC.RAFF_GUE, "#,##0.00")
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_calore_EER
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             fld.Text = "-"
                     End Select
 

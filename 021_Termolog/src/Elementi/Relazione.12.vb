@@ -54,9 +54,9 @@ Partial Public Class Relazione
         If boolRISC Then
             ' The generic generator fields are filled first over the same range; the loop below
             ' fills only the heat-pump fields.
-            SostituisciCampi_Generatore_Generico_2014(posPartenza, Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento, risultati_2013, gen, gen_CALCOLO_2013)
+            SostituisciCampi_Generatore_Generico_2014(posPartenza, Archivi.clDati.E_SINGOLO_SERVIZIO.H, risultati_2013, gen, gen_CALCOLO_2013)
         Else
-            SostituisciCampi_Generatore_Generico_2014(posPartenza, Archivi.clDati.E_SINGOLO_SERVIZIO.ACS, risultati_2013, gen, gen_CALCOLO_2013)
+            SostituisciCampi_Generatore_Generico_2014(posPartenza, Archivi.clDati.E_SINGOLO_SERVIZIO.W, risultati_2013, gen, gen_CALCOLO_2013)
         End If
 
         Dim [enum] As TextFieldCollectionBase.TextFieldEnumerator
@@ -448,15 +448,15 @@ Partial Public Class Relazione
                             ' The system is found through the thermal plant identified by
                             ' GUID_CT_2013, then through that plant's heating, DHW or cooling
                             ' system GUID.
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Riscaldamento : tipoSI = Edificio.SistemiImpiantistici_H.Find(Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : tipoSI = Edificio.SistemiImpiantistici_W.Find(Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
-                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.Raffrescamento : tipoSI = Edificio.SistemiImpiantistici_C.Find(Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H : tipoSI = Edificio.SistemiImpiantistici_H.Find(Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W : tipoSI = Edificio.SistemiImpiantistici_W.Find(Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C : tipoSI = Edificio.SistemiImpiantistici_C.Find(Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
                         End Select
 
                         Select Case tipoSI
-                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua : appField.Text = "Acqua"
-                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aria : appField.Text = "Aria"
-                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Assente : appField.Text = "-"
+                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : appField.Text = "Acqua"
+                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : appField.Text = "Aria"
+                            Case Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : appField.Text = "-"
                         End Select
                     ' Same end marker as finePompa: the next section is inserted where this field
                     ' stood.

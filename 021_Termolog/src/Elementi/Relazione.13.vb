@@ -23,11 +23,11 @@ Partial Public Class Relazione
 
         Dim esistonoCaldaieEnergiaTermica As Boolean = False
 
-        If singoloServizio = E_SINGOLO_SERVIZIO.ACS Then
+        If singoloServizio = E_SINGOLO_SERVIZIO.W Then
             ' This applies only to hot water. When hot water isn't centralized and this plant
             ' serves ACS, the Prospetto31 template is chosen. For heating and cooling the flag
             ' stays False.
-            esistonoCaldaieEnergiaTermica = (Not Me.Edificio.CENTRALIZZATO_ACS) And (Me.Edificio.CentraliTermiche.Find(GUID_CT_2013).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS)
+            esistonoCaldaieEnergiaTermica = (Not Me.Edificio.CENTRALIZZATO_ACS) And (Me.Edificio.CentraliTermiche.Find(GUID_CT_2013).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
         End If
 
         Dim fileName As String = ""
@@ -91,23 +91,23 @@ Partial Public Class Relazione
                         ' For any other service the variable keeps its default. A fluid type other
                         ' than the three below leaves the field text unchanged.
                         Select Case singoloServizio
-                            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                            Case E_SINGOLO_SERVIZIO.H
                                 tipologiaSistemaImpiantistico = Me.Edificio.SistemiImpiantistici_H.Find(Me.Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_H).Tipologia
 
-                            Case E_SINGOLO_SERVIZIO.ACS
+                            Case E_SINGOLO_SERVIZIO.W
                                 tipologiaSistemaImpiantistico = Me.Edificio.SistemiImpiantistici_W.Find(Me.Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_W).Tipologia
 
-                            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                            Case E_SINGOLO_SERVIZIO.C
                                 tipologiaSistemaImpiantistico = Me.Edificio.SistemiImpiantistici_C.Find(Me.Edificio.CentraliTermiche.Find(GUID_CT_2013).GUID_SI_C).Tipologia
 
                         End Select
 
                         Select Case tipologiaSistemaImpiantistico
-                            Case TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Acqua
+                            Case TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                 campo.Text = "Acqua"
-                            Case TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ARIA
+                            Case TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                 campo.Text = "Aria"
-                            Case TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ElettricaDiretta
+                            Case TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                 campo.Text = "-"
                         End Select
 
@@ -163,7 +163,7 @@ Partial Public Class Relazione
                         ' The position text depends on the calculation method. Under the 2014
                         ' method it is blank. Methods not listed leave the template text.
                         Select Case METODO_DI_CALCOLO
-                            Case clProgetto.METODO_DI_CALCOLO.CTI_RTE1_8_Rev02
+                            Case clProgetto.METODO_DI_CALCOLO.Semplificato
 
                                 Dim posGen As String = ""
                                 ' If cmbF2 is neither 0 nor 1, posGen stays empty, and the suffix
@@ -185,7 +185,7 @@ Partial Public Class Relazione
                                 End If
                                 campo.Text = posGen
 
-                            Case clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_2_2008
+                            Case clProgetto.METODO_DI_CALCOLO.Analitico_B2
                                 Select Case gen.cmbUbicazioneGeneratore
                                     Case 0
                                         campo.Text = "All'esterno"
@@ -195,7 +195,7 @@ Partial Public Class Relazione
                                         campo.Text = "All'interno"
                                 End Select
 
-                            Case clProgetto.METODO_DI_CALCOLO.UNI_TS_11300_2_2014
+                            Case clProgetto.METODO_DI_CALCOLO.Analitico_B3
                                 campo.Text = ""
                         End Select
 
@@ -231,7 +231,7 @@ Partial Public Class Relazione
                 ' In cooling plants only heat pumps, both compression and absorption, get a
                 ' section. Any other category writes nothing.
                 Select Case CT.generatori_XML(i).categoria
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore_Assorbimento
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                         SostituisciCampi_POMPA_C(risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
                 End Select
@@ -248,7 +248,7 @@ Partial Public Class Relazione
 
                 ' ACS plants can list generators marked for cooling. They are skipped, so no
                 ' hot-water section is filled for them.
-                If CT.generatori_XML(i).Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.raffrescamento Then
+                If CT.generatori_XML(i).Servizio = TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
                     Continue For
                 End If
 
@@ -256,34 +256,34 @@ Partial Public Class Relazione
                 Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
 
                 Select Case CT.generatori_XML(i).categoria
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         ' A cogeneration group gets one section per unit. All units share the
                         ' group's calculation result.
                         For Each cogen As clSingoloCogeneratore In CType(CT.generatori_XML(i), clCogeneratori).Cogeneratori
-                            SostituisciCampi_COGENERATORE(E_SINGOLO_SERVIZIO.ACS, "", risultati_2013, cogen, GEN_Calcolo)
+                            SostituisciCampi_COGENERATORE(E_SINGOLO_SERVIZIO.W, "", risultati_2013, cogen, GEN_Calcolo)
                         Next
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreBiomassa
-                        SostituisciCampi_BIOMASSA(E_SINGOLO_SERVIZIO.ACS, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
+                        SostituisciCampi_BIOMASSA(E_SINGOLO_SERVIZIO.W, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico
-                        SostituisciCampi_GENERATORE_ELETTRICO(E_SINGOLO_SERVIZIO.ACS, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
+                        SostituisciCampi_GENERATORE_ELETTRICO(E_SINGOLO_SERVIZIO.W, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreGasFossile
-                        SostituisciCampi_CALDAIA(E_SINGOLO_SERVIZIO.ACS, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
+                        SostituisciCampi_CALDAIA(E_SINGOLO_SERVIZIO.W, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
 
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         ' The first argument is True in the hot-water walk and False in the
                         ' heating walk for the same routine.
                         SostituisciCampi_POMPA_H_W(True, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore_Assorbimento
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                         SostituisciCampi_POMPA_H_W(True, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
 
                     Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
-                        SostituisciCampi_TELERISCALDAMENTO(E_SINGOLO_SERVIZIO.ACS, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
+                        SostituisciCampi_TELERISCALDAMENTO(E_SINGOLO_SERVIZIO.W, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
                 End Select
 
@@ -302,30 +302,30 @@ Partial Public Class Relazione
                 Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
 
                 Select Case CT.generatori_XML(i).categoria
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratore
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                         For Each cogen As clSingoloCogeneratore In CType(CT.generatori_XML(i), clCogeneratori).Cogeneratori
-                            SostituisciCampi_COGENERATORE(E_SINGOLO_SERVIZIO.RISCALDAMENTO, "", risultati_2013, cogen, GEN_Calcolo)
+                            SostituisciCampi_COGENERATORE(E_SINGOLO_SERVIZIO.H, "", risultati_2013, cogen, GEN_Calcolo)
                         Next
 
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreBiomassa
-                        SostituisciCampi_BIOMASSA(E_SINGOLO_SERVIZIO.RISCALDAMENTO, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
+                        SostituisciCampi_BIOMASSA(E_SINGOLO_SERVIZIO.H, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreElettrico
-                        SostituisciCampi_GENERATORE_ELETTRICO(E_SINGOLO_SERVIZIO.RISCALDAMENTO, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
+                        SostituisciCampi_GENERATORE_ELETTRICO(E_SINGOLO_SERVIZIO.H, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GeneratoreGasFossile
-                        SostituisciCampi_CALDAIA(E_SINGOLO_SERVIZIO.RISCALDAMENTO, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
+                        SostituisciCampi_CALDAIA(E_SINGOLO_SERVIZIO.H, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo, CT.GUID)
 
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         SostituisciCampi_POMPA_H_W(False, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
-                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore_Assorbimento
+                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                         SostituisciCampi_POMPA_H_W(False, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
                     Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
-                        SostituisciCampi_TELERISCALDAMENTO(E_SINGOLO_SERVIZIO.RISCALDAMENTO, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
+                        SostituisciCampi_TELERISCALDAMENTO(E_SINGOLO_SERVIZIO.H, "", risultati_2013, CT.generatori_XML(i), GEN_Calcolo)
 
                 End Select
 
@@ -351,15 +351,15 @@ Partial Public Class Relazione
         ' service leaves the flag False and falls to the unit sum, which adds nothing and returns
         ' 0.
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Riscaldamento
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_ACS
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Raffrescamento
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case E_SINGOLO_SERVIZIO.L
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Riscaldamento
-            Case E_SINGOLO_SERVIZIO.TRASPORTO
+            Case E_SINGOLO_SERVIZIO.T
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Riscaldamento
         End Select
 
@@ -367,19 +367,19 @@ Partial Public Class Relazione
         If edificioCentralizzato Then
             'edificio centralizzato
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
                     Calcolo_QR_Ep_rinnovabile = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     Calcolo_QR_Ep_rinnovabile = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
                     Calcolo_QR_Ep_rinnovabile = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+                Case E_SINGOLO_SERVIZIO.L
                     Calcolo_QR_Ep_rinnovabile = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.TRASPORTO
+                Case E_SINGOLO_SERVIZIO.T
                     Calcolo_QR_Ep_rinnovabile = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren_Stagionale
 
             End Select
@@ -390,19 +390,19 @@ Partial Public Class Relazione
                 ' Resume Next means a unit whose result can't be read is left out of the sum, and
                 ' the loop goes on with the others.
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Calcolo_QR_Ep_rinnovabile = Calcolo_QR_Ep_rinnovabile + sub_Edificio.out_UnitaCalcoloH_2013.Qp_ren_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         Calcolo_QR_Ep_rinnovabile = Calcolo_QR_Ep_rinnovabile + sub_Edificio.out_UnitaCalcoloW_2013.Qp_ren_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Calcolo_QR_Ep_rinnovabile = Calcolo_QR_Ep_rinnovabile + sub_Edificio.out_UnitaCalcoloC_2013.Qp_ren_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+                    Case E_SINGOLO_SERVIZIO.L
                         Calcolo_QR_Ep_rinnovabile = Calcolo_QR_Ep_rinnovabile + sub_Edificio.out_UnitaCalcoloL_2013.Qp_ren_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.TRASPORTO
+                    Case E_SINGOLO_SERVIZIO.T
                         Calcolo_QR_Ep_rinnovabile = Calcolo_QR_Ep_rinnovabile + sub_Edificio.out_UnitaCalcoloV_2013.Qp_ren_Stagionale
 
                 End Select
@@ -424,34 +424,34 @@ Partial Public Class Relazione
         ' This must choose the same flag as the renewable calculation, so that both figures for a
         ' service cover the same scope.
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+            Case E_SINGOLO_SERVIZIO.H
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Riscaldamento
-            Case E_SINGOLO_SERVIZIO.ACS
+            Case E_SINGOLO_SERVIZIO.W
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_ACS
-            Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+            Case E_SINGOLO_SERVIZIO.C
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Raffrescamento
-            Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+            Case E_SINGOLO_SERVIZIO.L
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Riscaldamento
-            Case E_SINGOLO_SERVIZIO.TRASPORTO
+            Case E_SINGOLO_SERVIZIO.T
                 edificioCentralizzato = Me.Edificio.CENTRALIZZATO_Riscaldamento
         End Select
 
         If edificioCentralizzato Then
             'edificio centralizzato
             Select Case singoloServizio
-                Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                Case E_SINGOLO_SERVIZIO.H
                     Calcolo_QR_Ep_totale = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.ACS
+                Case E_SINGOLO_SERVIZIO.W
                     Calcolo_QR_Ep_totale = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                Case E_SINGOLO_SERVIZIO.C
                     Calcolo_QR_Ep_totale = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+                Case E_SINGOLO_SERVIZIO.L
                     Calcolo_QR_Ep_totale = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot_Stagionale
 
-                Case E_SINGOLO_SERVIZIO.TRASPORTO
+                Case E_SINGOLO_SERVIZIO.T
                     Calcolo_QR_Ep_totale = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot_Stagionale
 
             End Select
@@ -462,19 +462,19 @@ Partial Public Class Relazione
                 ' Resume Next means a unit whose total can't be read is left out, so the sum may
                 ' cover fewer units than UnitàImmobiliari holds.
                 Select Case singoloServizio
-                    Case E_SINGOLO_SERVIZIO.RISCALDAMENTO
+                    Case E_SINGOLO_SERVIZIO.H
                         Calcolo_QR_Ep_totale = Calcolo_QR_Ep_totale + sub_Edificio.out_UnitaCalcoloH_2013.QpTot_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.ACS
+                    Case E_SINGOLO_SERVIZIO.W
                         Calcolo_QR_Ep_totale = Calcolo_QR_Ep_totale + sub_Edificio.out_UnitaCalcoloW_2013.QpTot_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.RAFFRESCAMENTO
+                    Case E_SINGOLO_SERVIZIO.C
                         Calcolo_QR_Ep_totale = Calcolo_QR_Ep_totale + sub_Edificio.out_UnitaCalcoloC_2013.QpTot_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.ILLUMINAZIONE
+                    Case E_SINGOLO_SERVIZIO.L
                         Calcolo_QR_Ep_totale = Calcolo_QR_Ep_totale + sub_Edificio.out_UnitaCalcoloL_2013.QpTot_Stagionale
 
-                    Case E_SINGOLO_SERVIZIO.TRASPORTO
+                    Case E_SINGOLO_SERVIZIO.T
                         Calcolo_QR_Ep_totale = Calcolo_QR_Ep_totale + sub_Edificio.out_UnitaCalcoloV_2013.QpTot_Stagionale
 
                 End Select

@@ -16,7 +16,7 @@ Partial Public Class Relazione
         Select Case qualeTabella
             Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
                 ' Every case reads the TOTALE service, never a single service.
-                CalcolaNearbyCened = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA, clDati.E_SINGOLO_SERVIZIO.TOTALE)
+                CalcolaNearbyCened = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, clDati.E_SINGOLO_SERVIZIO.TOTALE)
             Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                 CalcolaNearbyCened = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA, clDati.E_SINGOLO_SERVIZIO.TOTALE)
             Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE

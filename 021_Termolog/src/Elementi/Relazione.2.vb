@@ -31,19 +31,19 @@ Namespace Elementi
             ' Alignment is set after each write, so it applies wherever that write left the
             ' selection.
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Left
-            If servizio = ClGlobal.E_SERVIZIO.Riscaldamento Then
+            If servizio = ClGlobal.E_SERVIZIO.H Then
                 ' Every energy value is divided by 3.6 before formatting. For example, 36 prints
                 ' as "36" / 3.6 = "10.00".
-                GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format(risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA, clDati.E_SINGOLO_SERVIZIO.Riscaldamento) / 3.6, "#,##0.00"))
-            ElseIf servizio = ClGlobal.E_SERVIZIO.Raffrescamento Then
-                GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format(risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA, clDati.E_SINGOLO_SERVIZIO.Raffrescamento) / 3.6, "#,##0.00"))
+                GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format(risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA, clDati.E_SINGOLO_SERVIZIO.H) / 3.6, "#,##0.00"))
+            ElseIf servizio = ClGlobal.E_SERVIZIO.C Then
+                GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format(risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA, clDati.E_SINGOLO_SERVIZIO.C) / 3.6, "#,##0.00"))
             End If
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 3, Format(progettoCorrente.fpnren_EnEl_Off, "#,##0.00"))
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
-            If servizio = ClGlobal.E_SERVIZIO.Riscaldamento Then
+            If servizio = ClGlobal.E_SERVIZIO.H Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 4, Format(risultati.Qp_i_nren_ENERGIA_ELETTRICA_H / 3.6, "#,##0.00"))
-            ElseIf servizio = ClGlobal.E_SERVIZIO.Raffrescamento Then
+            ElseIf servizio = ClGlobal.E_SERVIZIO.C Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 4, Format(risultati.Qp_i_nren_ENERGIA_ELETTRICA_W / 3.6, "#,##0.00"))
             End If
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
@@ -51,17 +51,17 @@ Namespace Elementi
             riga += 1
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 1, "Energia elettrica prodotta localmente e utilizzata")
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Left
-            If servizio = ClGlobal.E_SERVIZIO.Riscaldamento Then
+            If servizio = ClGlobal.E_SERVIZIO.H Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format(risultati.Qdel_i_PHV_H / 3.6, "#,##0.00"))
-            ElseIf servizio = ClGlobal.E_SERVIZIO.Raffrescamento Then
+            ElseIf servizio = ClGlobal.E_SERVIZIO.C Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format(risultati.Qdel_i_PHV_W / 3.6, "#,##0.00"))
             End If
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 3, Format(progettoCorrente.fpnren_EnEl_Off, "#,##0.00"))
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
-            If servizio = ClGlobal.E_SERVIZIO.Riscaldamento Then
+            If servizio = ClGlobal.E_SERVIZIO.H Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 4, Format(risultati.Qp_i_PHV_OnSite_EL_nren_H / 3.6, "#,##0.00"))
-            ElseIf servizio = ClGlobal.E_SERVIZIO.Raffrescamento Then
+            ElseIf servizio = ClGlobal.E_SERVIZIO.C Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 4, Format(risultati.Qp_i_PHV_OnSite_EL_nren_W / 3.6, "#,##0.00"))
             End If
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
@@ -69,21 +69,21 @@ Namespace Elementi
             riga += 1
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 1, "Energia elettrica prodotta localmente e reimmessa in rete")
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Left
-            If servizio = ClGlobal.E_SERVIZIO.Riscaldamento Then
+            If servizio = ClGlobal.E_SERVIZIO.H Then
                 ' Exported electricity is the photovoltaic share plus the cogeneration share.
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format((risultati.Qdel_i_EXP_PHV_H + risultati.Qdel_i_EXP_CG_H) / 3.6, "#,##0.00"))
-            ElseIf servizio = ClGlobal.E_SERVIZIO.Raffrescamento Then
+            ElseIf servizio = ClGlobal.E_SERVIZIO.C Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 2, Format((risultati.Qdel_i_EXP_PHV_W + risultati.Qdel_i_EXP_CG_W) / 3.6, "#,##0.00"))
             End If
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 3, Format(progettoCorrente.fpnren_El_Phv_Exp, "#,##0.00"))
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
-            If servizio = ClGlobal.E_SERVIZIO.Riscaldamento Then
+            If servizio = ClGlobal.E_SERVIZIO.H Then
                 ' Column 4 is computed here from the export factor, unlike the two rows above,
                 ' which read their nren value from the results. For example, (20 + 16) * 0.5 / 3.6
                 ' prints as 5.00.
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 4, Format((risultati.Qdel_i_EXP_PHV_H + risultati.Qdel_i_EXP_CG_H) * progettoCorrente.fpnren_El_Phv_Exp / 3.6, "#,##0.00"))
-            ElseIf servizio = ClGlobal.E_SERVIZIO.Raffrescamento Then
+            ElseIf servizio = ClGlobal.E_SERVIZIO.C Then
                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, riga, 4, Format((risultati.Qdel_i_EXP_PHV_W + risultati.Qdel_i_EXP_CG_W) * progettoCorrente.fpnren_El_Phv_Exp / 3.6, "#,##0.00"))
             End If
             Me.txText.Selection.ParagraphFormat.Alignment = TX.HorizontalAlignment.Right
@@ -159,7 +159,7 @@ Namespace Elementi
 
                             ' Only ducts that carry flow of the main segment are labelled main or
                             ' zone distribution channel. All others show "-".
-                            If TuboAria.Appartenenza = clTubazione_Aria.E_APPARTENENZA.PortataDiSegmentoPrincipale Then
+                            If TuboAria.Appartenenza = clTubazione_Aria.E_APPARTENENZA.Di_SI Then
                                 If TuboAria.bool_Canale_Di_SI_Principale Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(Me.txText, tabella, i, 3, "Canale principale")
                                 Else

@@ -29,11 +29,11 @@ Partial Public Class Relazione
         ' The two regional decrees have their own templates. Any other decree falls back to the
         ' national template.
         Select Case prog.Decreto
-            Case clProgetto.eDECRETO.MODERNO_2015_08_26_EMILIA_ROMAGNA
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                 NomeModello = IO.Path.Combine(Strumenti.Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_ER_PrincipaliRisultatiCalcoli_INPUT)
-            Case clProgetto.eDECRETO.MODERNO_2015_08_26_VALLE_AOSTA
+            Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                 NomeModello = IO.Path.Combine(Strumenti.Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_VA_PrincipaliRisultatiCalcoli_INPUT)
-            Case clProgetto.eDECRETO.MODERNO_2015_08_26
+            Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                 NomeModello = IO.Path.Combine(Strumenti.Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_PrincipaliRisultatiCalcoli_INPUT)
             Case Else
                 NomeModello = IO.Path.Combine(Strumenti.Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_PrincipaliRisultatiCalcoli_INPUT)
@@ -48,7 +48,7 @@ Partial Public Class Relazione
 
         Cert_H.CaricaDaXML()
         ' This certificate is used only for the renewable-corrected limit in EPILIMDLGS28.
-        Dim Cert_CENTRALIZZATA As New Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, False, False, "", E_COSA_CALCOLO.CENTRALIZZATO_PRODUZIONE, False)
+        Dim Cert_CENTRALIZZATA As New Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, False, False, False, False, "", E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         Cert_CENTRALIZZATA.CaricaDaXML()
         ' The flag is set only when a generator belongs to the district-heating category. DHW
         ' plants are searched only if no heating plant matched. QRhwlim and the
@@ -141,7 +141,7 @@ Partial Public Class Relazione
                         i = i + 1
                     End If
                     If i > 1 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, i)
+                        table.Rows.Add(TableAddPosition.Bottom, i)
                     End If
                     Dim r As Integer = 3
                     For p As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
@@ -188,7 +188,7 @@ Partial Public Class Relazione
                     ' The dash override comes after the value is set. For the Piano straordinario
                     ' intervention type the field therefore always shows "-", whatever the
                     ' computation gave.
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
 
                 Case "HPRIMOT_LIM"
                     If progettoCorrente.IsLombardia Then
@@ -202,11 +202,11 @@ Partial Public Class Relazione
                         item.Text = Cert_H.HprimoT_limite_PRO.ToString("N2")
                     End If
 
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "VERHPRIMOT"
                     item.Text = ""
                     item.Text = CStr(IIf(Cert_H.HprimoT_PRO < Cert_H.HprimoT_limite_PRO, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "ASOLEST"
                     item.Text = ""
                     item.Text = Cert_H.ASolEst_ASupUtile.ToString("N4")
@@ -220,13 +220,13 @@ Partial Public Class Relazione
                     If Edificio.CENTRALIZZATO_Riscaldamento Then i = i + 1
 
                     If i > 1 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, i)
+                        table.Rows.Add(TableAddPosition.Bottom, i)
                     End If
 
                     Dim r As Integer = 3
                     ' Built once before the loop. Each unit's ratio is then computed from it by
                     ' GUID.
-                    Dim Cert2 As New cl11300_2017("", Edificio, progettoCorrente, folderTemp, ClGlobal.E_COSA_CALCOLO.STATODIFATTO, "STATODIFATTO", "STATODIFATTO", True)
+                    Dim Cert2 As New cl11300_2017("", Edificio, progettoCorrente, folderTemp, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, "STATODIFATTO", "STATODIFATTO", True)
                     For p As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
                         Dim value As Double = Cert2.Epix7_EDIFICIO_RIFERIMENTO_PROGETTO_ASolEst_ASupUtile(ClGlobal.edificio.UnitàImmobiliari(p).GUID, Nothing)
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, ClGlobal.edificio.UnitàImmobiliari(p).Nome)
@@ -375,7 +375,7 @@ Partial Public Class Relazione
                         ' fourth row that is not written. Example: 3 units gives i = 2, so 8 rows
                         ' are appended and the blocks start at rows 3, 7 and 11.
                         If i > 1 Then
-                            table.Rows.Add(TableAddPosition.AfterLastRow, i * 4)
+                            table.Rows.Add(TableAddPosition.Bottom, i * 4)
                         End If
                         Dim r As Integer = 3
 
@@ -445,40 +445,40 @@ Partial Public Class Relazione
                 Case "EPHND"
                     item.Text = ""
                     item.Text = Cert_H.Ep_invol_H.ToString("N2")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "EPHND_LIM"
                     item.Text = ""
                     item.Text = Cert_H.Ep_invol_H_limite_PRO.ToString("N2")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "VEREPHND"
                     item.Text = ""
                     item.Text = CStr(IIf(Cert_H.Ep_invol_H < Cert_H.Ep_invol_H_limite_PRO, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "EPCND"
                     item.Text = ""
                     item.Text = Cert_H.Ep_invol_C.ToString("N2")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "EPCND_LIM"
                     item.Text = ""
                     item.Text = Cert_H.Ep_invol_C_limite_PRO.ToString("N2")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
 
                 Case "VEREPCND"
                     item.Text = ""
                     item.Text = CStr(IIf(Cert_H.Ep_invol_C < Cert_H.Ep_invol_C_limite_PRO, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "EPGLTOT"
                     item.Text = ""
                     item.Text = Cert_H.Ep_gl_tot.ToString("N2")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "EPGLTOT_LIM"
                     item.Text = ""
                     item.Text = Cert_H.Ep_gl_Limite_tot_PRO.ToString("N2")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "VEREPGLTOT"
                     item.Text = ""
                     item.Text = CStr(IIf(Cert_H.Ep_gl_tot < Cert_H.Ep_gl_Limite_tot_PRO, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "EPGLNR"
                     item.Text = ""
                     item.Text = Cert_H.Ep_gl_nren.ToString("N2")
@@ -491,7 +491,7 @@ Partial Public Class Relazione
                 Case "ETAH"
                     item.Text = ""
                     item.Text = Cert_H.Eta_g_H_tot.ToString("N3")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "ETAH_LIM"
                     item.Text = ""
                     If progettoCorrente.IsLombardia Then
@@ -508,7 +508,7 @@ Partial Public Class Relazione
                         End If
                     End If
 
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "VERETAH"
                     item.Text = ""
                     Dim limite As Double
@@ -528,29 +528,29 @@ Partial Public Class Relazione
                     ' Efficiency passes when it exceeds the limit, the opposite sense of the
                     ' energy-index checks. A value equal to the limit prints "No".
                     item.Text = CStr(IIf(Cert_H.Eta_g_H_tot > limite, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                 Case "ETAW"
                     item.Text = ""
                     item.Text = Cert_H.Eta_g_W_tot.ToString("N3")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                     ' A dash is also printed when the building has no DHW plant or zero DHW need.
                     ' Either this condition or the intervention type is enough to blank the field.
                     If progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 OrElse Cert_H.Ep_invol_W = 0 Then item.Text = "-"
                 Case "ETAW_LIM"
                     item.Text = ""
                     item.Text = Cert_H.Eta_g_W_limite_nren_PRO.ToString("N3")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                     If progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 OrElse Cert_H.Ep_invol_W = 0 Then item.Text = "-"
                 Case "VERETAW"
                     item.Text = ""
                     item.Text = CStr(IIf(Cert_H.Eta_g_W_tot > Cert_H.Eta_g_W_limite_nren_PRO, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                     If progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 OrElse Cert_H.Ep_invol_W = 0 Then item.Text = "-"
                 Case "ETAC"
                     item.Text = ""
 
                     item.Text = Cert_H.Eta_g_C_tot.ToString("N3")
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                     ' Same rule for cooling: no cooling plant, or zero cooling need, gives "-".
                     If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 OrElse Cert_H.Ep_invol_C = 0 Then item.Text = "-"
                 Case "ETAC_LIM"
@@ -570,7 +570,7 @@ Partial Public Class Relazione
                         End If
                     End If
 
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                     If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 OrElse Cert_H.Ep_invol_C = 0 Then item.Text = "-"
                 Case "VERETAC"
                     item.Text = ""
@@ -589,7 +589,7 @@ Partial Public Class Relazione
                         End If
                     End If
                     item.Text = CStr(IIf(Cert_H.Eta_g_C_tot > LimiteEtaC, "Si", "No"))
-                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90._3_Piano_straordinario Then item.Text = "-"
+                    If prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria Then item.Text = "-"
                     If progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 OrElse Cert_H.Ep_invol_C = 0 Then item.Text = "-"
                 Case "PERCFOTO"
                     item.Text = ""
@@ -626,7 +626,7 @@ Partial Public Class Relazione
 
 
                         If NumFonti > 1 Then
-                            table.Rows.Add(TableAddPosition.AfterLastRow, NumFonti - 1)
+                            table.Rows.Add(TableAddPosition.Bottom, NumFonti - 1)
                         End If
 
 
@@ -757,7 +757,7 @@ Partial Public Class Relazione
 
 
                         If numerofonti > 1 Then
-                            table.Rows.Add(TableAddPosition.AfterLastRow, numerofonti - 1)
+                            table.Rows.Add(TableAddPosition.Bottom, numerofonti - 1)
                         End If
 
                         ' H and W rows are written even when zero, while C, L, V and T are written
@@ -815,7 +815,7 @@ Partial Public Class Relazione
                                 categoria = clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
                             Case 4
                                 tabella_fonte = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                                categoria = clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA
+                                categoria = clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                             Case 5
                                 tabella_fonte = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                                 categoria = clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA
@@ -824,7 +824,7 @@ Partial Public Class Relazione
                                 categoria = clCombustibile.E_CATEGORIA.CARBONE
                             Case 7
                                 tabella_fonte = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
-                                categoria = clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA_RETE
+                                categoria = clCombustibile.E_CATEGORIA.Energia_elettrica
                             Case 8
                                 tabella_fonte = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
                                 categoria = clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
@@ -887,7 +887,7 @@ Partial Public Class Relazione
                     ' Rows are added only for sources found. With none, the template's single data
                     ' row stays blank.
                     If numerofonti > 1 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, numerofonti - 1)
+                        table.Rows.Add(TableAddPosition.Bottom, numerofonti - 1)
                     End If
                     Dim r As Integer = 3
                     For i As Integer = 0 To listariga.Count - 1
@@ -955,7 +955,7 @@ Partial Public Class Relazione
 
 
                         If numerofonti > 1 Then
-                            table.Rows.Add(TableAddPosition.AfterLastRow, numerofonti - 1)
+                            table.Rows.Add(TableAddPosition.Bottom, numerofonti - 1)
                         End If
 
 
@@ -1006,7 +1006,7 @@ Partial Public Class Relazione
                     If Valori(5) = 0 = False Then numerofonti += 1
 
                     If numerofonti > 1 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, numerofonti - 1)
+                        table.Rows.Add(TableAddPosition.Bottom, numerofonti - 1)
                     End If
 
                     For i As Integer = 0 To 5
@@ -1048,7 +1048,7 @@ Partial Public Class Relazione
                     If Valori(5) = 0 = False Then numerofonti += 1
 
                     If numerofonti > 1 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, numerofonti - 1)
+                        table.Rows.Add(TableAddPosition.Bottom, numerofonti - 1)
                     End If
                     For i As Integer = 0 To 4
                         If Valori(i) = 0 AndAlso i > 1 Then Continue For
@@ -1089,7 +1089,7 @@ Partial Public Class Relazione
                     If Valori(5) = 0 = False Then numerofonti += 1
 
                     If numerofonti > 1 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, numerofonti - 1)
+                        table.Rows.Add(TableAddPosition.Bottom, numerofonti - 1)
                     End If
                     For i As Integer = 0 To 5
                         If Valori(i) = 0 AndAlso i > 1 Then Continue For
@@ -1148,7 +1148,7 @@ Partial Public Class Relazione
                     Dim i As Integer = 4, r As Integer = 2
                     r = 5
                     If r > 0 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, r)
+                        table.Rows.Add(TableAddPosition.Bottom, r)
                     End If
                     FabbCombTabella_2014(Cert_H, E_SERVIZIO.H, table, i)
                 Case "FabbCombTabellaW".ToUpper
@@ -1158,7 +1158,7 @@ Partial Public Class Relazione
                     Dim i As Integer = 4, r As Integer = 1
                     r = 5
                     If r > 0 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, r)
+                        table.Rows.Add(TableAddPosition.Bottom, r)
                     End If
                     FabbCombTabella_2014(Cert_H, E_SERVIZIO.W, table, i)
                 Case "FabbEnElTabellaH".ToUpper
@@ -1169,7 +1169,7 @@ Partial Public Class Relazione
                     ' starting at row 4.
                     Dim i As Integer = 4, r As Integer = 2
                     If r > 0 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, r)
+                        table.Rows.Add(TableAddPosition.Bottom, r)
                     End If
                     FabbEnElTabella_2014(Cert_H, E_SERVIZIO.H, table, i)
                 Case "FabbEnElTabellaW".ToUpper
@@ -1179,7 +1179,7 @@ Partial Public Class Relazione
                     Dim i As Integer = 4, r As Integer = 2
 
                     If r > 0 Then
-                        table.Rows.Add(TableAddPosition.AfterLastRow, r)
+                        table.Rows.Add(TableAddPosition.Bottom, r)
                     End If
                     FabbEnElTabella_2014(Cert_H, E_SERVIZIO.W, table, i)
                 Case "FabbElettRete".ToUpper
@@ -1295,7 +1295,7 @@ Partial Public Class Relazione
                     ' movable shading are listed.
                     For citrato As Integer = 1 To pluriStrutture
                         Dim ListaStruts As clProprietaProgetto.STRUTTURA_STRUTTURE = progettoCorrente.IstanzaProprieta.gb_Strutture(citrato)
-                        If ListaStruts.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FinestraBase Then
+                        If ListaStruts.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                             If ListaStruts.boolNessunaSchermaturaMobile = True Then
                                 NumFinestre += 1
                                 ' Unlike the other checks this one is not strict: ggl equal to the
@@ -1314,7 +1314,7 @@ Partial Public Class Relazione
                     ' With no qualifying window no rows are written, and the template's single
                     ' data row stays blank.
                     If NumFinestre > 1 Then
-                        table2.Rows.Add(TableAddPosition.AfterLastRow, NumFinestre - 1)
+                        table2.Rows.Add(TableAddPosition.Bottom, NumFinestre - 1)
                     End If
                     Dim currenra As Integer = 3
                     For jj As Integer = 0 To EtaStr.Count - 1

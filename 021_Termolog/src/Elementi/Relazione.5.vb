@@ -27,16 +27,16 @@ Namespace Elementi
             ' Centralised heating certifies the plant; otherwise the certification covers the
             ' building.
             If Edificio.CENTRALIZZATO_Riscaldamento Then
-                eCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.IMPIANTO
+                eCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
             Else
-                eCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO
+                eCertificazione = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
             End If
 
             ' Passed ByRef, so the caller receives this new instance.
             verifiche_STRUTTURE = New ElencoStrutturePerVerifica(folderTemp,
                                                                 eCertificazione,
                                                                 GUID_Certificazione,
-                                                                ElencoStrutturePerVerifica.E_COSA_VERIFICO.DISPERSIONI,
+                                                                ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge,
                                                                 Edificio,
                                                                 progettoCorrente
                                                                 )

@@ -24,9 +24,9 @@ Partial Public Class Relazione
         ' Emilia-Romagna and Valle d'Aosta have their own templates; every other decree, including
         ' none, uses the national one.
         Select Case ClGlobal.prog.Decreto
-            Case clProgetto.eDECRETO.EmiliaRomagnaER
+            Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                 nomefile_Template = System.IO.Path.Combine(Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_ER_Verifiche_dlgs28_INPUT)
-            Case clProgetto.eDECRETO.ValledAosta
+            Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                 nomefile_Template = System.IO.Path.Combine(Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_VA_Verifiche_dlgs28_INPUT)
             Case clProgetto.eDECRETO.nessuno
                 nomefile_Template = System.IO.Path.Combine(Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_Verifiche_dlgs28_INPUT)
@@ -54,7 +54,7 @@ Partial Public Class Relazione
 
         ' This second result set, for the hot-water-only case, is used only when computing the
         ' corrected primary-energy limit.
-        Dim CalcoliOUTPUT_SoloimpiantoACS As New Archivi.clCertificazione_OUTPUT("", Me.folderTemp, GUID_Certificazione, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Verifica_Ristrutturazione_SoloImmissioneACS, False)
+        Dim CalcoliOUTPUT_SoloimpiantoACS As New Archivi.clCertificazione_OUTPUT("", Me.folderTemp, GUID_Certificazione, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
         CalcoliOUTPUT_SoloimpiantoACS.CaricaDaXML()
 
         '' Ricerca Pompa di calore
@@ -69,11 +69,11 @@ Partial Public Class Relazione
         ' A gas heat pump in any heating plant, or failing that in any hot-water plant, removes
         ' the QrGL minimum check. It is also passed on to the corrected-limit condition.
         For Each CenTer As Archivi.cl_CentraleTermica In CalcoliOUTPUT.CentraliTermiche_H
-            If CenTer.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_gas) Then POMPA_DI_CALORE_PRESENTE = True
+            If CenTer.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then POMPA_DI_CALORE_PRESENTE = True
         Next
         If POMPA_DI_CALORE_PRESENTE = False Then
             For Each CenTer As Archivi.cl_CentraleTermica In CalcoliOUTPUT.CentraliTermiche_W
-                If CenTer.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_gas) Then POMPA_DI_CALORE_PRESENTE = True
+                If CenTer.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then POMPA_DI_CALORE_PRESENTE = True
             Next
         End If
 
@@ -174,7 +174,7 @@ Partial Public Class Relazione
                         End If
                     Case "AMB_RISTR_SI"
                         appField.Text = " "
-                        If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ristrutturazione Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica Then
+                        If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica Then
                             'SE LA SNetta è >= a 1000 mq
                             'allora impostate entrambe le X
                             If CalcoliOUTPUT.SNetta_H >= 1000 Then
@@ -190,7 +190,7 @@ Partial Public Class Relazione
                         If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.nuova_costruzione Then
                             appField.Text = " "
                         Else
-                            If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ristrutturazione Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica Then
+                            If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica Then
                                 'SE LA SNetta è >= a 1000 mq
                                 'allora impostate entrambe le X
                                 If CalcoliOUTPUT.SNetta_H >= 1000 Then
@@ -273,7 +273,7 @@ Partial Public Class Relazione
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
                                             Dim generatori_DB As clGeneratore_DB = CenTer.generatori_DB.FindByGUID_XML(CenTer.generatori_XML(Generatore).GUID_XML)
                                             Dim Calcoli As Archivi.clGeneratore_Calcolo_2013 = CenTer.generatori_CALCOLO.FindBy_ID_DB(generatori_DB.ID)
-                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
                                                 i += 1
                                                 Qos_POMPE_FER_annuo = 0
                                                 ' generatori_CALCOLO is indexed by the same position
@@ -302,7 +302,7 @@ Partial Public Class Relazione
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
                                             Dim generatori_DB As clGeneratore_DB = CenTer.generatori_DB.FindByGUID_XML(CenTer.generatori_XML(Generatore).GUID_XML)
                                             Dim Calcoli As Archivi.clGeneratore_Calcolo_2013 = CenTer.generatori_CALCOLO.FindBy_ID_DB(generatori_DB.ID)
-                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
                                                 i += 1
                                                 Qos_POMPE_FER_annuo = 0
                                                 If CenTer.generatori_XML(Generatore).Serve_H Then Qos_POMPE_FER_annuo += CenTer.generatori_CALCOLO(Generatore).outH.Qos_POMPE_Stagionale
@@ -324,7 +324,7 @@ Partial Public Class Relazione
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
                                             Dim generatori_DB As clGeneratore_DB = CenTer.generatori_DB.FindByGUID_XML(CenTer.generatori_XML(Generatore).GUID_XML)
                                             Dim Calcoli As Archivi.clGeneratore_Calcolo_2013 = CenTer.generatori_CALCOLO.FindBy_ID_DB(generatori_DB.ID)
-                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
                                                 i += 1
                                                 Qos_POMPE_FER_annuo = 0
                                                 Qos_POMPE_FER_annuo += CenTer.generatori_CALCOLO(Generatore).outW.Qos_POMPE_Stagionale

@@ -54,11 +54,11 @@ Partial Public Class Relazione
         ' Both 2020 regional decrees use the ER template. DM 26/06/15 and every other decree use
         ' the generic one, so path_CERTIFICAZIONE is always assigned.
         Select Case ClGlobal.prog.Decreto
-            Case eDECRETO._2020_DGR_4_40__2020_INP__PA
+            Case eDECRETO.Legge90_EMILIA_ROMAGNA
                 path_CERTIFICAZIONE = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), StampaGenerica.NomeDOC_RelazioneTecnica_90_ER_ImpiantiTermici_INPUT)
-            Case eDECRETO._2020_DGR_1_46__2020_INP__PA
+            Case eDECRETO.Legge90_EMILIA_ROMAGNA
                 path_CERTIFICAZIONE = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), StampaGenerica.NomeDOC_RelazioneTecnica_90_ER_ImpiantiTermici_INPUT)
-            Case eDECRETO._2013_DM_26_06_15
+            Case eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                 path_CERTIFICAZIONE = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), StampaGenerica.NomeDOC_RelazioneTecnica_90_ImpiantiTermici_INPUT)
             Case Else
                 path_CERTIFICAZIONE = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), StampaGenerica.NomeDOC_RelazioneTecnica_90_ImpiantiTermici_INPUT)
@@ -215,7 +215,7 @@ Partial Public Class Relazione
                 Case "SistDistImp_25".ToUpper
                     'valorizza classificazione sistema distribuivo DECRETO_2020_25
                     'metterlo nel campo che sicuramente esiste 
-                    If progettoCorrente.Decreto <> eDECRETO._2020_DGR_1_52__2020_INP__PP Then
+                    If progettoCorrente.Decreto <> eDECRETO.Legge90_EMILIA_ROMAGNA Then
                         If testi10.Testo_DIS <> "" Then
                             field.Text = testi10.Testo_DIS
                         Else
@@ -224,7 +224,7 @@ Partial Public Class Relazione
                     End If
 
                     'valorizzo nella cella della tabella in DECRETO 25/52
-                    If progettoCorrente.Decreto = eDECRETO._2020_DGR_1_52__2020_INP__PP Then
+                    If progettoCorrente.Decreto = eDECRETO.Legge90_EMILIA_ROMAGNA Then
                         'stampo
                         Dim row As Integer = 1
                         ' Each entry other than "-" must contain a "|" separating its two cells.
@@ -372,7 +372,7 @@ Partial Public Class Relazione
 
                     ' DESCRBACS ends up holding the text of the building's GENERATORI_CALDAIE
                     ' prescription, not an empty field.
-                    field.Text = Edificio.Prescrizioni.Find(Prescrizione.E_TIPO.GENERATORI_CALDAIE).Testo
+                    field.Text = Edificio.Prescrizioni.Find(Prescrizione.E_TIPO.BACS).Testo
 
                 Case "CONFIGIMPCENTRSI"
                     ' Exactly one of CONFIGIMPCENTRSI and CONFIGIMPAUTSI is marked.
@@ -688,14 +688,14 @@ Partial Public Class Relazione
                             Select Case CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).Tipologia
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                     boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).DistribuzioneAeraulica, cl_Distribuzione_SI).boolTabellareIdronico
-                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Elettrico
+                                Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                     boolTabellare = False
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                     boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).DistribuzioneIdronica, cl_Distribuzione_SI).boolTabellareIdronico
                             End Select
                             ' Fi_des is replaced by "-" only for method MC006 with boolTabellare
                             ' set.
-                            If Not (progettoCorrente.MetodoDiCalcolo_2013 = METODO_DI_CALCOLO.MC006 And boolTabellare) Then
+                            If Not (progettoCorrente.MetodoDiCalcolo_2013 = METODO_DI_CALCOLO.Semplificato And boolTabellare) Then
                                 ScriviCella_TabelleVariabili(txText, table2, row, 5, Format(CType(compZona.Ramificazioni_H(Index_rEmiH), cl_Ramificazione_H).Fi_des, "#,##0.00"))
                                 txText.Selection.ParagraphFormat.Alignment = 2
                             Else
@@ -960,7 +960,7 @@ Partial Public Class Relazione
                                 FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.GAS_NATURALE)
                             Case 1
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
-                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.GPL_misto)
+                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.GPL)
                             Case 2
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
                                 FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.GASOLIO)
@@ -969,7 +969,7 @@ Partial Public Class Relazione
                                 FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE)
                             Case 4
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.BIOMASSA_LIQUIDA_GASSOSA)
+                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa)
                             Case 5
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
                                 FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.BIOMASSA_SOLIDA)
@@ -978,13 +978,13 @@ Partial Public Class Relazione
                                 FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.CARBONE)
                             Case 7
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
-                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.Energia_elettrica_rete)
+                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.Energia_elettrica)
                             Case 8
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
-                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.BIOMASSA_RIFIUTI_SOLIDI_URBANI)
+                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani)
                             Case 9
                                 pos = clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
-                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.Teleriscaldamento_teleraffrescamento_calore_rinnovabile)
+                                FuelName = clCombustibile.NomeCategoria(clCombustibile.E_CATEGORIA.Teleriscaldamento)
                         End Select
 
                         For j = 0 To 5

@@ -67,64 +67,64 @@ Partial Public Class Relazione
         ' Qf_i is filled only for RISCALDAMENTO (slot H) and ACQUA (slot W). Any other service, or
         ' a category not listed, leaves it at 0.
         Select Case categoriaVettoreEnergetico
-            Case clCombustibile.E_CATEGORIA.METANO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
-                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.METANO, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
-                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.METANO, clDati.E_SINGOLO_SERVIZIO.W)
+            Case clCombustibile.E_CATEGORIA.Gas_naturale
+                If servizio = ClGlobal.E_SERVIZIO.H Then
+                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Gas_naturale, clDati.E_SINGOLO_SERVIZIO.H)
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
+                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Gas_naturale, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.GASOLIO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.GASOLIO, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.GASOLIO, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.GPL
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.GPL, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.GPL, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
-            Case clCombustibile.E_CATEGORIA.BIOMASSE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
-                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.BIOMASSE, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
-                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.BIOMASSE, clDati.E_SINGOLO_SERVIZIO.W)
+            Case clCombustibile.E_CATEGORIA.Biomassa_solida
+                If servizio = ClGlobal.E_SERVIZIO.H Then
+                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Biomassa_solida, clDati.E_SINGOLO_SERVIZIO.H)
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
+                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Biomassa_solida, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.TELERISCALDAMENTO, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.CARBONE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.CARBONE, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.CARBONE, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
-            Case clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
-                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
-                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE, clDati.E_SINGOLO_SERVIZIO.W)
+            Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
+                If servizio = ClGlobal.E_SERVIZIO.H Then
+                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, clDati.E_SINGOLO_SERVIZIO.H)
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
+                    Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
             Case clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, clDati.E_SINGOLO_SERVIZIO.H)
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qf_i = risultati.Qdel_i_PerVettore(clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO, clDati.E_SINGOLO_SERVIZIO.W)
                 End If
         End Select
@@ -149,64 +149,64 @@ Partial Public Class Relazione
         ' but through named properties. A new category or service must be added to both blocks, or
         ' this column reads 0.
         Select Case categoriaVettoreEnergetico
-            Case clCombustibile.E_CATEGORIA.METANO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+            Case clCombustibile.E_CATEGORIA.Gas_naturale
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_GAS_NATURALE_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_GAS_NATURALE_W
                 End If
             Case clCombustibile.E_CATEGORIA.GASOLIO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_GASOLIO_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_GASOLIO_W
                 End If
             Case clCombustibile.E_CATEGORIA.GPL
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_GPL_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_GPL_W
                 End If
             Case clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_OLIO_COMBUSTIBILE_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_OLIO_COMBUSTIBILE_W
                 End If
-            Case clCombustibile.E_CATEGORIA.BIOMASSE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+            Case clCombustibile.E_CATEGORIA.Biomassa_solida
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_BIOMASSA_SOLIDA_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_BIOMASSA_SOLIDA_W
                 End If
             Case clCombustibile.E_CATEGORIA.TELERISCALDAMENTO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_TELERISCALDAMENTO_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_TELERISCALDAMENTO_W
                 End If
             Case clCombustibile.E_CATEGORIA.CARBONE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_CARBONE_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_CARBONE_W
                 End If
-            Case clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+            Case clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_BIOMASSA_LIQUIDA_GASSOSA_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_BIOMASSA_LIQUIDA_GASSOSA_W
                 End If
             Case clCombustibile.E_CATEGORIA.RIFIUTI_SOLIDI_URBANI
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_RIFIUTI_SOLIDI_URBANI_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_RIFIUTI_SOLIDI_URBANI_W
                 End If
             Case clCombustibile.E_CATEGORIA.TELERAFFRESCAMENTO
-                If servizio = ClGlobal.E_SERVIZIO.RISCALDAMENTO Then
+                If servizio = ClGlobal.E_SERVIZIO.H Then
                     Qp_i_nren = risultati.Qp_i_nren_TELERAFFRESCAMENTO_H
-                ElseIf servizio = ClGlobal.E_SERVIZIO.ACQUA Then
+                ElseIf servizio = ClGlobal.E_SERVIZIO.W Then
                     Qp_i_nren = risultati.Qp_i_nren_TELERAFFRESCAMENTO_W
                 End If
         End Select
@@ -250,7 +250,7 @@ Partial Public Class Relazione
     Private Sub FabbCombTabella_2014(ByVal risultati As clCertificazione_OUTPUT, ByVal servizio As ClGlobal.E_SERVIZIO, ByRef tabella As Table, ByVal riga As Integer)
 
         'Metano: gas naturale
-        RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.METANO, servizio)
+        RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.Gas_naturale, servizio)
         ' riga is passed ByVal, so these increments only move the local row. The caller's row is
         ' not advanced. Ten consecutive rows starting at riga are filled, and the call order fixes
         ' the row order in the table.
@@ -266,7 +266,7 @@ Partial Public Class Relazione
         RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.OLIO_COMBUSTIBILE, servizio)
         riga += 1
         'Biomasse solide
-        RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.BIOMASSE, servizio)
+        RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.Biomassa_solida, servizio)
         riga += 1
 
         'Teleriscaldamento
@@ -278,7 +278,7 @@ Partial Public Class Relazione
         riga += 1
 
         'biomasse liquide e gassose
-        RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.BIOMASSE_LIQUIDE, servizio)
+        RigaQuotaRinnovabile_2014(risultati, tabella, riga, clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa, servizio)
         riga += 1
 
         'rifiuti solidi urbani

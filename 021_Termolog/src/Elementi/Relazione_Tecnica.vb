@@ -21,11 +21,11 @@ Namespace Elementi
 
             Dim Percorso_TXT As String
             Select Case prog.Decreto
-                Case clProgetto.eDECRETO.D_Regione_EmiliaRomagna
+                Case clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA
                     Percorso_TXT = IO.Path.Combine(Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_ER_Verifiche_dlgs28_INPUT)
-                Case clProgetto.eDECRETO.D_Regione_ValledAosta
+                Case clProgetto.eDECRETO.legge90_VALLE_AOSTA
                     Percorso_TXT = IO.Path.Combine(Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_VA_Verifiche_dlgs28_INPUT)
-                Case clProgetto.eDECRETO.D_Legge90
+                Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX
                     Percorso_TXT = IO.Path.Combine(Programma.Folder_Templates, StampaGenerica.NomeDOC_RelazioneTecnica_90_Verifiche_dlgs28_INPUT)
                 ' Any decree not listed falls back to the national Legge 90 template, the same one
                 ' D_Legge90 uses.
@@ -61,7 +61,7 @@ Namespace Elementi
             ' A second output is loaded for the same certification, limited to the law checks. It
             ' is only used as the reference for the corrected EP limit.
             Dim Certificazione_OUTPUT_PRO As clCertificazione_OUTPUT
-            Certificazione_OUTPUT_PRO = New clCertificazione_OUTPUT("", Me.folderTemp, GUID_Certificazione, False, False, False, False, "", E_COSA_CALCOLO.solo_VERIFICHE_legge, False)
+            Certificazione_OUTPUT_PRO = New clCertificazione_OUTPUT("", Me.folderTemp, GUID_Certificazione, False, False, False, False, "", E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             Call Certificazione_OUTPUT_PRO.CaricaDaXML()
             '------------------------------------------------------------------------
             ' controllo per individuare generatore
@@ -259,7 +259,7 @@ Namespace Elementi
                         ' The renovation box is ticked only for total or partial renovation with a
                         ' net heated area of at least 1000. For example, a partial renovation of
                         ' 800 leaves it blank.
-                        If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_parziale Then
+                        If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristruttuazoine_parziale_con_ampliamento Then
                             If Certificazione_OUTPUT.SNetta_H >= 1000 Then
                                 f.Text = "X"
                             End If
@@ -274,7 +274,7 @@ Namespace Elementi
                         If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione Then
                             f.Text = " "
                         Else
-                            If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_parziale Then
+                            If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale Or progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristruttuazoine_parziale_con_ampliamento Then
 
                                 If Certificazione_OUTPUT.SNetta_H >= 1000 Then
                                     f.Text = " "
@@ -413,7 +413,7 @@ Namespace Elementi
                                             Dim GEN_db As clGeneratore_DB = CT.generatori_DB.FindByGUID_XML(CT.generatori_XML(iGEN).GUID_XML)
                                             Dim GEN_calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_db.ID)
 
-                                            If CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_gas_motore_endoreversibile_H_W Or CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_gas_motore_endoreversibile_W Then
+                                            If CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 
                                                 n_generatori_pdc += 1
 
@@ -451,7 +451,7 @@ Namespace Elementi
                                             Dim GEN_db As clGeneratore_DB = CT.generatori_DB.FindByGUID_XML(CT.generatori_XML(iGEN).GUID_XML)
                                             Dim GEN_calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_db.ID)
 
-                                            If CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_gas_motore_endoreversibile_H_W Or CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_gas_motore_endoreversibile_W Then
+                                            If CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 
                                                 n_generatori_pdc += 1
 
@@ -484,7 +484,7 @@ Namespace Elementi
                                             Dim GEN_db As clGeneratore_DB = CT.generatori_DB.FindByGUID_XML(CT.generatori_XML(iGEN).GUID_XML)
                                             Dim GEN_calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_db.ID)
 
-                                            If CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_gas_motore_endoreversibile_H_W Or CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_gas_motore_endoreversibile_W Then
+                                            If CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Or CT.generatori_XML(iGEN).categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 
                                                 n_generatori_pdc += 1
                                                 QOV_solare_Stagionale = 0

@@ -257,7 +257,7 @@ Public Class Rinnovabili
             risultati_2013.CaricaDaXML()
             ' Loaded on every sheet, though only the DLgs 199 branch in SostituisciCampiVerifica
             ' reads it.
-            Dim risultati_Dlgs199 As New clCertificazione_OUTPUT("", folderTemp, ed.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Verifiche_DLgs199, False)
+            Dim risultati_Dlgs199 As New clCertificazione_OUTPUT("", folderTemp, ed.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199, False)
             risultati_Dlgs199.CaricaDaXML()
             SostituisciCampiVerifica(txText, risultati_2013, risultati_Dlgs199, "Intero edificio")
             If IO.File.Exists(nomeDOC) Then IO.File.Delete(nomeDOC)
@@ -289,10 +289,10 @@ Public Class Rinnovabili
             ' argument. Otherwise the argument is empty, as in the building sheet.
             If ClGlobal.prog.SuperBonusProgettista Then
                 risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "VERIFICHE", motore, False)
-                risultati_Dlgs199 = New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "VERIFICHE", ClGlobal.E_COSA_CALCOLO.Verifiche_DLgs199, False)
+                risultati_Dlgs199 = New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "VERIFICHE", ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199, False)
             Else
                 risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "", motore, False)
-                risultati_Dlgs199 = New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Verifiche_DLgs199, False)
+                risultati_Dlgs199 = New clCertificazione_OUTPUT("", folderTemp, UI.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199, False)
             End If
             risultati_2013.CaricaDaXML()
             risultati_Dlgs199.CaricaDaXML()
@@ -336,7 +336,7 @@ Public Class Rinnovabili
         ' Under DDUO 2456/2017, or when DataDIA_DLgs199 is not set, the check uses the total
         ' global EP and the DLgs 28 limit. Otherwise it uses the non-renewable sum of heating, hot
         ' water and cooling against the DLgs 199 limit.
-        If prg.DecretoUltimaVerifica = clProgetto.eDECRETO.DDUO_2456_2017 OrElse Not prg.DataDIA_DLgs199 Then
+        If prg.DecretoUltimaVerifica = clProgetto.eDECRETO.Legge90_LOMBARDIA OrElse Not prg.DataDIA_DLgs199 Then
             epGL = risultati_2013.Ep_gl_tot
             ' The limit takes the standard Qrgl even when the printed qrGL is the CENED2 value.
             epGL_lim = md_VerificheDiLegge.LIMITE_Legge90_DLgs28_EpLimiteCorrettoFonteRinnovabile(risultati_2013.Qrgl, potenzaPHV, superficiePHV, risultati_2013.Ep_gl_Limite_tot_PRO)
@@ -357,7 +357,7 @@ Public Class Rinnovabili
                     Dim testo As String = "La presente verifica è richiesta soltanto nei casi di impossibilità tecnica di ottemperare, in tutto o in parte, agli obblighi di integrazione di cui "
                     ' Same condition as the EP branch above. The cited rule must stay in step with
                     ' the limit actually used.
-                    testo &= IIf(prg.DecretoUltimaVerifica = clProgetto.eDECRETO.DDUO_2456_2017 OrElse Not prg.DataDIA_DLgs199, "al punto 6.14, lettera c) della Dduo 2456/2017", "all’Allegato III del Decreto 199/2021")
+                    testo &= IIf(prg.DecretoUltimaVerifica = clProgetto.eDECRETO.Legge90_LOMBARDIA OrElse Not prg.DataDIA_DLgs199, "al punto 6.14, lettera c) della Dduo 2456/2017", "all’Allegato III del Decreto 199/2021")
                     testo &= ", opportunamente evidenziata dal progettista nella relazione tecnica"
                     singleField.Text = testo
                 Case "QrW".ToUpper
@@ -411,17 +411,17 @@ Public Class Rinnovabili
                     singleField.Text = "-"
                     ' For energy upgrades and second-level major renovations, all three EP fields
                     ' show "-" instead of values.
-                    If prg.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneEnergetica AndAlso Not (prg.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2Livello) Then
+                    If prg.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica AndAlso Not (prg.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2Livello) Then
                         singleField.Text = Format(epGL, "#,##0.00")
                     End If
                 Case "EPglTOT_lim".ToUpper
                     singleField.Text = "-"
-                    If prg.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneEnergetica AndAlso Not (prg.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2Livello) Then
+                    If prg.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica AndAlso Not (prg.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2Livello) Then
                         singleField.Text = Format(epGL_lim, "#,##0.00")
                     End If
                 Case "VerEPgltot".ToUpper
                     singleField.Text = "-"
-                    If prg.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.RiqualificazioneEnergetica AndAlso Not (prg.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2Livello) Then
+                    If prg.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.riqualificazione_energetica AndAlso Not (prg.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImportante_2Livello) Then
                         ' A strict comparison, so an EP equal to its limit is not verified.
                         singleField.Text = IIf(epGL < epGL_lim, "Verificato", "Non Verificato")
                     End If

@@ -149,7 +149,7 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
             Verso = Dispers.Verso.ToLower
 
             Select Case Dispers.tipoStrutt
-                Case E_TIPO_STRUTTURA.Opaco, E_TIPO_STRUTTURA.Opaco_Composto
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                     IncorporaOpaca(ID_Struttura, chiave, tipoOpaca)
 
                     Select Case chiave
@@ -191,12 +191,12 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                             If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
                     End Select
 
-                Case E_TIPO_STRUTTURA.Trasparente
+                Case E_TIPO_STRUTTURA.FINESTRA
 
                     If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
 
 
-                Case E_TIPO_STRUTTURA.PavimentoControterra 'vs terreno
+                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO 'vs terreno
 
                     ' Ground floors add to the slab total only when Verso is exactly "terreno".
                     If Verso = "terreno" Then
@@ -212,9 +212,9 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                     End If
 
                 ' Double-glazing units contribute no area to any total.
-                Case E_TIPO_STRUTTURA.VetroCamera
+                Case E_TIPO_STRUTTURA.PONTE
 
-                Case E_TIPO_STRUTTURA.PrecalcolataTrasparente
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
 
                     IncorporaPrecalcolata(ID_Struttura, chiave, tipoOpaca)
@@ -308,12 +308,12 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
             End If
 
             Select Case Dispers.tipoStrutt
-                Case E_TIPO_STRUTTURA.Opaco, E_TIPO_STRUTTURA.Opaco_Composto
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
 
                     Me.AnalizzaOpaca(Area_Dispers, ID_Struttura, "", interno, True, esterno, usaLimiteLegge)
                     Superficie += Area_Dispers
 
-                Case E_TIPO_STRUTTURA.Trasparente
+                Case E_TIPO_STRUTTURA.FINESTRA
 
                     Dim k_F As Finestra = IncorporaFinestra(ID_Struttura)
 
@@ -368,7 +368,7 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                         End If
                     End If
 
-                Case E_TIPO_STRUTTURA.PavimentoControterra 'vs terreno
+                Case E_TIPO_STRUTTURA.STRU_VS_TERRENO 'vs terreno
                     Superficie += Area_Dispers
 
                     Dim k_P_C As Pavimento = IncorporaPavimento(ID_Struttura)
@@ -381,10 +381,10 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                     If Not String.IsNullOrEmpty(k_P_C.ParetePerimetraleControterra) Then Me.AnalizzaOpaca(k_P_C.P * k_P_C.z, 0, k_P_C.ParetePerimetraleControterra, interno, True, False, usaLimiteLegge)
                     If Not String.IsNullOrEmpty(k_P_C.PareteVsEsternoSopraTerreno) Then Me.AnalizzaOpaca(k_P_C.P * k_P_C.Hpav, 0, k_P_C.PareteVsEsternoSopraTerreno, interno, True, False, usaLimiteLegge)
 
-                Case E_TIPO_STRUTTURA.VetroCamera
+                Case E_TIPO_STRUTTURA.PONTE
 
 
-                Case E_TIPO_STRUTTURA.PrecalcolataTrasparente
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                     Superficie += Area_Dispers
 

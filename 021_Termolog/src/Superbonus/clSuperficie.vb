@@ -128,13 +128,13 @@ Namespace Superbonus
                 ' Mi occupo delle pareti
                 ' ----------------------------
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.versoEsterno
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO
                         ' ----------------
                         ' pareti verso esterno
                         ' ----------------
                         Return TIPO_SUP.Parete_Esterno
 
-                    Case Archivi.ClGlobal.E_VERSO.versoTerreno
+                    Case Archivi.ClGlobal.E_VERSO.TERRENO
                         ' ----------------
                         ' pareti verso terreno
                         ' ----------------
@@ -142,7 +142,7 @@ Namespace Superbonus
 
                     ' versoAV and versoVR both count as unheated zones. The inner Select has no
                     ' Case Else, so other directions reach the final -1.
-                    Case Archivi.ClGlobal.E_VERSO.versoAV, Archivi.ClGlobal.E_VERSO.versoVR
+                    Case Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         ' -----------------------------
                         ' pareti verso ambienti non riscaldati
                         ' -----------------------------
@@ -155,19 +155,19 @@ Namespace Superbonus
                 ' Mi occupo dei pavimenti
                 ' --------------------------
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.versoEsterno
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO
                         ' ----------------
                         ' pavimenti verso esterno
                         ' ----------------
                         Return TIPO_SUP.Pavimento_Esterno
 
-                    Case Archivi.ClGlobal.E_VERSO.versoTerreno
+                    Case Archivi.ClGlobal.E_VERSO.TERRENO
                         ' --------------------------------
                         ' pavimenti verso terreno
                         ' --------------------------------
                         Return TIPO_SUP.Pavimento_Terreno
 
-                    Case Archivi.ClGlobal.E_VERSO.versoAV, Archivi.ClGlobal.E_VERSO.versoVR
+                    Case Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         ' --------------------------------
                         ' pavimenti verso ambienti non riscaldati
                         ' --------------------------------
@@ -180,20 +180,20 @@ Namespace Superbonus
                 ' Mi occupo dei soffitti
                 ' -------------------------
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.versoEsterno
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO
                         ' ----------------
                         ' Soffitti verso esterno
                         ' ----------------
                         Return TIPO_SUP.Soffitto_Esterno
 
 
-                    Case Archivi.ClGlobal.E_VERSO.versoTerreno
+                    Case Archivi.ClGlobal.E_VERSO.TERRENO
                         ' ----------------
                         ' Soffitti verso terreno
                         ' ----------------
                         Return TIPO_SUP.Soffitto_Terreno
 
-                    Case Archivi.ClGlobal.E_VERSO.versoAV, Archivi.ClGlobal.E_VERSO.versoVR
+                    Case Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         ' ----------------
                         ' Soffitti verso ambienti non riscaldati
                         ' ----------------
@@ -206,19 +206,19 @@ Namespace Superbonus
                 ' Mi occupo delle coperture
                 ' -------------------------
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.versoEsterno
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO
                         ' ----------------
                         ' coperture verso esterno
                         ' ----------------
                         Return TIPO_SUP.Coperture_Esterno
 
-                    Case Archivi.ClGlobal.E_VERSO.versoTerreno
+                    Case Archivi.ClGlobal.E_VERSO.TERRENO
                         ' ----------------
                         ' coperture verso terreno
                         ' ----------------
                         Return TIPO_SUP.Coperture_Terreno
 
-                    Case Archivi.ClGlobal.E_VERSO.versoAV, Archivi.ClGlobal.E_VERSO.versoVR
+                    Case Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         ' ----------------
                         ' coperture verso ambienti non riscaldati
                         ' ----------------

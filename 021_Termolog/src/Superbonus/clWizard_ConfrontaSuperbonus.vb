@@ -127,7 +127,7 @@ Public Class clWizard_ConfrontaSuperbonus
         ' ones.
         SuperficieDisperdente = New clSuperficie
 
-        _IstanzaInvolucro = New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.COMPLETO, E_COSA_CALCOLO.INVERNALE, E_COME_CALCOLO_INVOLUCRO.STRATIGRAFICO, edificio, prog, folderTemp, edificio.GUID, False, False, String.Empty, False)
+        _IstanzaInvolucro = New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, edificio, prog, folderTemp, edificio.GUID, False, False, String.Empty, False)
         IstanzaInvolucro.CaricaDaXML()
 
         ' With no heated zones the totals stay at zero, and PercentualeSuperficie returns 0 for
@@ -141,8 +141,8 @@ Public Class clWizard_ConfrontaSuperbonus
                     ' Only heat-losing opaque surfaces are counted. Windows, thermal bridges and
                     ' unheated spaces are skipped, as are surfaces facing heated zones, the same
                     ' zone or another unit.
-                    If strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VANO_NON_RISCALDATO Then
-                        If strutturaAttuale.versoEnum <> E_VERSO.ZONA_RISCALDATA AndAlso strutturaAttuale.versoEnum <> E_VERSO.STESSA_ZONA AndAlso strutturaAttuale.versoEnum <> E_VERSO.ALTRA_UNITA Then
+                    If strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
+                        If strutturaAttuale.versoEnum <> E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO AndAlso strutturaAttuale.versoEnum <> E_VERSO.LOCALE_INTERNO_ALLA_ZONA AndAlso strutturaAttuale.versoEnum <> E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO Then
                             ' da considerare
                             AnalizzaDispersione(i, strutturaAttuale)
                         End If
@@ -169,15 +169,15 @@ Public Class clWizard_ConfrontaSuperbonus
         ' before its area or H is added to the totals.
         Select Case tipologia
             Case "Parete"
-                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PARETI_METALLO_MEDIA_LEGGERA
+                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
             Case "Pavimento"
-                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTO_PIANO
+                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
             Case "Soffitto"
                 uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.SOFFITTO
             Case "Copertura"
-                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.COPERTURA_PIANO_MISTO
+                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Copertura
             Case "Stru. vs terreno"
-                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.PAVIMENTO_PIANO
+                uLimite.CategoriaStruttura = Archivi.ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
             Case Else
                 Return
         End Select
@@ -187,7 +187,7 @@ Public Class clWizard_ConfrontaSuperbonus
         ' The limit accumulates area times the limit U, and only when btrx > 0. For example, 10 of
         ' area at a limit of 0.3 adds 3. Index 0 accumulates the actual H for every surface,
         ' whether or not btrx is positive.
-        If btrx > 0 Then SuperficieDisperdente.Htr(tipoSup)(1) += dispe.AreaNetta * uLimite.CalcolaULimite_Struttura(E_COSA_CALCOLO.INVERNALE)
+        If btrx > 0 Then SuperficieDisperdente.Htr(tipoSup)(1) += dispe.AreaNetta * uLimite.CalcolaULimite_Struttura(E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         uLimite = Nothing
     End Sub
@@ -203,28 +203,28 @@ Public Class clWizard_ConfrontaSuperbonus
         Select Case tipologia
             Case "Parete"
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.UCV, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.VERSO_PIANO_AUTORIMESSA
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.GARAGE
 
                     Case Else
                         Return False
                 End Select
             Case "Pavimento"
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.UCV, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.VERSO_PIANO_AUTORIMESSA
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.GARAGE
 
                     Case Else
                         Return False
                 End Select
             Case "Soffitto"
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.UCV, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.VERSO_PIANO_AUTORIMESSA
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.GARAGE
 
                     Case Else
                         Return False
                 End Select
             Case "Copertura"
                 Select Case strutturaAttuale.versoEnum
-                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.UCV, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.VERSO_PIANO_AUTORIMESSA
+                    Case Archivi.ClGlobal.E_VERSO.ESTERNO, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, Archivi.ClGlobal.E_VERSO.TERRENO, Archivi.ClGlobal.E_VERSO.GARAGE
 
                     Case Else
                         Return False
@@ -283,42 +283,42 @@ Public Class clWizard_ConfrontaSuperbonus
 
                 Dim tipoSup As clSuperficie.TIPO_SUP = clSuperficie.StrutturaToTipoSuperficie(prog.IstanzaProprieta.gb_Strutture(j))
                 Dim sostituzione As New Archivi.Certificazione.Sostituzione
-                sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA
+                sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
 
                 With prog.IstanzaProprieta.gb_Strutture(j)
                     sostituzione.DescPrima = .Nome
                     sostituzione.Uprima = CSng(.U)
                     Select Case .Tipo
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRIMITIVA
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             sostituzione.IdPrima = .id
                             Select Case .TipoOpaca
                                 Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                                 Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PARETE
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA_PESANTE
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO
-                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA_PIANA
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
+                                Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_COPERTURA
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                             End Select
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.UNITA_PRECALCOLATA
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                             ' A negative IdPrima marks a precalculated unit. The branch at the
                             ' IdPrima > 0 test depends on this sign, and IdDopo keeps the same
                             ' convention.
                             sostituzione.IdPrima = 0 - .id
                             Select Case .TipoPrecalcolata
                                 Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PAVIMENTO
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                                 Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PARETE
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                                 Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.SOFFITTO
-                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOLAIO
-                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.COPERTURA
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
+                                Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_SOFFITTO
+                                    sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                             End Select
-                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURE_CONTRO_TERRA
+                        Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                             sostituzione.IdPrima = .id
-                            sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.CONTROTERRA
+                            sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                     End Select
 
                 End With
@@ -470,7 +470,7 @@ Public Class clWizard_ConfrontaSuperbonus
     Private Function CreaSostituzioneGeneratore(ByVal centraleNuova As clCentrale, ByVal centrale As Archivi.cl_CentraleTermica) As Archivi.Certificazione.Sostituzione
         On Error Resume Next
         Dim out As New Archivi.Certificazione.Sostituzione
-        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE
+        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
         out.GUIDCentraleDaSostuire = centrale.GUID
         out.GUIDCentraleNuova = centraleNuova.GUIDCentraleNuova
         out.StatoImpianto = centraleNuova.StatoImpianto
@@ -501,7 +501,7 @@ Public Class clWizard_ConfrontaSuperbonus
     Private Function CreaInstallazioneTermico(ByVal pannello As clTermico, ByVal centrale As Archivi.cl_CentraleTermica) As Archivi.Certificazione.Sostituzione
         On Error Resume Next
         Dim out As New Archivi.Certificazione.Sostituzione
-        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NUOVA_CENTRALE_TERMICA
+        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
         ' A new GUID used as the scenario state. The same value tags the solar thermal system, its
         ' storage and its file name.
         out.StatoImpianto = Guid.NewGuid.ToString
@@ -537,21 +537,21 @@ Public Class clWizard_ConfrontaSuperbonus
 
             ' Later lines take precedence. A central serving only heating forces SOLO_H even when
             ' the panel is marked SoloACS.
-            slr.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.ENTRAMBI
-            If .SoloACS Then slr.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.SOLO_ACS
-            If centrale.Serve_SoloH Then slr.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.SOLO_H
+            slr.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.HW
+            If .SoloACS Then slr.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.W
+            If centrale.Serve_SoloH Then slr.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.H
             ' A storage tank is created and linked only for a positive volume. Its service follows
             ' the final cmbACS_Riscaldamento value.
             If .VolAccumulo > 0 Then
                 Dim accumulo As New Archivi.cl_Accumulo
-                accumulo.Tipo = Archivi.cl_Accumulo.E_TIPO.SOLARE
+                accumulo.Tipo = Archivi.cl_Accumulo.E_TIPO.SolareTermico
                 Select Case slr.cmbACS_Riscaldamento
-                    Case Archivi.Solare.clSolare.E_SERVIZIO.ENTRAMBI
-                        accumulo.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ENTRAMBI
-                    Case Archivi.Solare.clSolare.E_SERVIZIO.SOLO_ACS
-                        accumulo.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                    Case Archivi.Solare.clSolare.E_SERVIZIO.SOLO_H
-                        accumulo.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento
+                    Case Archivi.Solare.clSolare.E_SERVIZIO.HW
+                        accumulo.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                    Case Archivi.Solare.clSolare.E_SERVIZIO.W
+                        accumulo.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
+                    Case Archivi.Solare.clSolare.E_SERVIZIO.H
+                        accumulo.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 End Select
                 accumulo.Stato = out.StatoImpianto
                 accumulo.VolumeAccumulo = .VolAccumulo
@@ -615,7 +615,7 @@ Public Class clWizard_ConfrontaSuperbonus
     Public Function CreaInstallazioneFotovoltaico() As Archivi.Certificazione.Sostituzione
         On Error Resume Next
         Dim out As New Archivi.Certificazione.Sostituzione
-        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.NUOVA_CENTRALE_TERMICA
+        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
         out.StatoImpianto = Guid.NewGuid.ToString
 
         Dim fotov As New Archivi.cl_SolareFotovoltaico
@@ -661,8 +661,8 @@ Public Class clWizard_ConfrontaSuperbonus
             If Not prog.IstanzaProprieta.gb_Strutture(j).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then Continue For
 
             Dim sostituzione As New Archivi.Certificazione.Sostituzione
-            sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA
-            sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.FINESTRA
+            sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
+            sostituzione.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
             With prog.IstanzaProprieta.gb_Strutture(j)
                 sostituzione.DescPrima = .Nome
@@ -753,7 +753,7 @@ Public Class clWizard_ConfrontaSuperbonus
     Public Function CreaInstallazioneSchermature() As Archivi.Certificazione.Sostituzione
         On Error Resume Next
         Dim out As New Archivi.Certificazione.Sostituzione
-        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHERMATURE
+        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
 
         out.Schermatura = Schermature
         out.CostoIntervento.CostoUnitario = 180
@@ -765,7 +765,7 @@ Public Class clWizard_ConfrontaSuperbonus
     Public Function CreaInstallazioneBACS() As Archivi.Certificazione.Sostituzione
         On Error Resume Next
         Dim out As New Archivi.Certificazione.Sostituzione
-        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS
+        out.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
         out.BACS = BACS
 
         ' The unit cost applies to the total dispersing surface. A total of 400 gives 20000.

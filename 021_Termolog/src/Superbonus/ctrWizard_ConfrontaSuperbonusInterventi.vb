@@ -105,7 +105,7 @@ Public Class ctrWizard_ConfrontaSuperbonusInterventi
     ''' </summary>
     Private Sub CheckBoxX3_CheckedChanging(sender As Object, e As CheckBoxXChangeEventArgs) Handles CheckBoxX3.CheckedChanging, CheckBoxX4.CheckedChanging
 
-        If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.SUPERBONUS, False) Then
+        If Not TERMOLOG.Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(TERMOLOG.Strumenti.Abilitazione.E_MODULI_DALNOTIX.BonusFiscali, False) Then
             e.Cancel = True
         End If
 

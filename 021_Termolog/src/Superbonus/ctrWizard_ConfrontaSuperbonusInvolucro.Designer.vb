@@ -420,7 +420,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox1, "LogicalTextBox1")
         Me.LogicalTextBox1.Name = "LogicalTextBox1"
-        Me.LogicalTextBox1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox1.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox1.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox1.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox1.ValoreMaxValidazione = 0R
@@ -430,7 +430,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox2, "LogicalTextBox2")
         Me.LogicalTextBox2.Name = "LogicalTextBox2"
-        Me.LogicalTextBox2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox2.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox2.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox2.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox2.ValoreMaxValidazione = 0R
@@ -440,7 +440,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox3, "LogicalTextBox3")
         Me.LogicalTextBox3.Name = "LogicalTextBox3"
-        Me.LogicalTextBox3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox3.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox3.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox3.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox3.ValoreMaxValidazione = 0R
@@ -450,7 +450,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox4, "LogicalTextBox4")
         Me.LogicalTextBox4.Name = "LogicalTextBox4"
-        Me.LogicalTextBox4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox4.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox4.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox4.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox4.ValoreMaxValidazione = 0R
@@ -460,7 +460,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox5, "LogicalTextBox5")
         Me.LogicalTextBox5.Name = "LogicalTextBox5"
-        Me.LogicalTextBox5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox5.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox5.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox5.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox5.ValoreMaxValidazione = 0R
@@ -470,7 +470,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox6, "LogicalTextBox6")
         Me.LogicalTextBox6.Name = "LogicalTextBox6"
-        Me.LogicalTextBox6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox6.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox6.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox6.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox6.ValoreMaxValidazione = 0R
@@ -480,7 +480,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox7, "LogicalTextBox7")
         Me.LogicalTextBox7.Name = "LogicalTextBox7"
-        Me.LogicalTextBox7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox7.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox7.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox7.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox7.ValoreMaxValidazione = 0R
@@ -490,7 +490,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox8, "LogicalTextBox8")
         Me.LogicalTextBox8.Name = "LogicalTextBox8"
-        Me.LogicalTextBox8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox8.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox8.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox8.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox8.ValoreMaxValidazione = 0R
@@ -500,7 +500,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox9, "LogicalTextBox9")
         Me.LogicalTextBox9.Name = "LogicalTextBox9"
-        Me.LogicalTextBox9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox9.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox9.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox9.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox9.ValoreMaxValidazione = 0R
@@ -510,7 +510,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox10, "LogicalTextBox10")
         Me.LogicalTextBox10.Name = "LogicalTextBox10"
-        Me.LogicalTextBox10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox10.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox10.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox10.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox10.ValoreMaxValidazione = 0R
@@ -520,7 +520,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox11, "LogicalTextBox11")
         Me.LogicalTextBox11.Name = "LogicalTextBox11"
-        Me.LogicalTextBox11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox11.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox11.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox11.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox11.ValoreMaxValidazione = 0R
@@ -530,7 +530,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusInvolucro
         '
         resources.ApplyResources(Me.LogicalTextBox12, "LogicalTextBox12")
         Me.LogicalTextBox12.Name = "LogicalTextBox12"
-        Me.LogicalTextBox12.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Numeri
+        Me.LogicalTextBox12.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Nessuno
         Me.LogicalTextBox12.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Nessuno
         Me.LogicalTextBox12.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Testo
         Me.LogicalTextBox12.ValoreMaxValidazione = 0R

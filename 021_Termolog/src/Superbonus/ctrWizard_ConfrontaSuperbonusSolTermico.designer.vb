@@ -201,10 +201,10 @@ Partial Class ctrWizard_ConfrontaSuperbonusSolTermico
         Me.txtNumPannelli.Location = New System.Drawing.Point(112, 119)
         Me.txtNumPannelli.Name = "txtNumPannelli"
         Me.txtNumPannelli.Size = New System.Drawing.Size(80, 21)
-        Me.txtNumPannelli.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NumeroRealeFissoDueDecimali
+        Me.txtNumPannelli.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtNumPannelli.TabIndex = 8
         Me.txtNumPannelli.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtNumPannelli.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NumeroReale
+        Me.txtNumPannelli.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtNumPannelli.ValoreMaxValidazione = 0R
         Me.txtNumPannelli.ValoreMinValidazione = 0R
         '
@@ -213,10 +213,10 @@ Partial Class ctrWizard_ConfrontaSuperbonusSolTermico
         Me.txtArea.Location = New System.Drawing.Point(112, 146)
         Me.txtArea.Name = "txtArea"
         Me.txtArea.Size = New System.Drawing.Size(80, 21)
-        Me.txtArea.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NumeroRealeFissoDueDecimali
+        Me.txtArea.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtArea.TabIndex = 9
         Me.txtArea.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtArea.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NumeroReale
+        Me.txtArea.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtArea.ValoreMaxValidazione = 0R
         Me.txtArea.ValoreMinValidazione = 0R
         '
@@ -225,10 +225,10 @@ Partial Class ctrWizard_ConfrontaSuperbonusSolTermico
         Me.txtAzimut.Location = New System.Drawing.Point(112, 173)
         Me.txtAzimut.Name = "txtAzimut"
         Me.txtAzimut.Size = New System.Drawing.Size(80, 21)
-        Me.txtAzimut.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NumeroRealeFissoDueDecimali
+        Me.txtAzimut.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtAzimut.TabIndex = 10
         Me.txtAzimut.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtAzimut.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NumeroReale
+        Me.txtAzimut.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAzimut.ValoreMaxValidazione = 0R
         Me.txtAzimut.ValoreMinValidazione = 0R
         '
@@ -237,10 +237,10 @@ Partial Class ctrWizard_ConfrontaSuperbonusSolTermico
         Me.txtInclinazione.Location = New System.Drawing.Point(112, 200)
         Me.txtInclinazione.Name = "txtInclinazione"
         Me.txtInclinazione.Size = New System.Drawing.Size(80, 21)
-        Me.txtInclinazione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NumeroRealeFissoDueDecimali
+        Me.txtInclinazione.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtInclinazione.TabIndex = 11
         Me.txtInclinazione.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtInclinazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NumeroReale
+        Me.txtInclinazione.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtInclinazione.ValoreMaxValidazione = 0R
         Me.txtInclinazione.ValoreMinValidazione = 0R
         '
@@ -282,10 +282,10 @@ Partial Class ctrWizard_ConfrontaSuperbonusSolTermico
         Me.txtAccumulo.Location = New System.Drawing.Point(112, 227)
         Me.txtAccumulo.Name = "txtAccumulo"
         Me.txtAccumulo.Size = New System.Drawing.Size(80, 21)
-        Me.txtAccumulo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.NumeroRealeFissoDueDecimali
+        Me.txtAccumulo.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Decimale
         Me.txtAccumulo.TabIndex = 15
         Me.txtAccumulo.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Intero
-        Me.txtAccumulo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.NumeroReale
+        Me.txtAccumulo.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.txtAccumulo.ValoreMaxValidazione = 0R
         Me.txtAccumulo.ValoreMinValidazione = 0R
         '

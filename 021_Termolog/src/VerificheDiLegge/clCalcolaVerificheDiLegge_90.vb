@@ -36,9 +36,9 @@ Public Class clCalcolaVerificheDiLegge_90
     ''' </summary>
     Protected Overrides ReadOnly Property Cosa_CERTIFICAZIONE() As E_CERTIFICAZIONE
         Get
-            If Edificio Is Nothing Then Return E_CERTIFICAZIONE.TUTTI
-            If Me.InteroEdificio Then Return E_CERTIFICAZIONE.TUTTI
-            Return E_CERTIFICAZIONE.SINGOLO
+            If Edificio Is Nothing Then Return E_CERTIFICAZIONE.INTERO_EDIFICIO
+            If Me.InteroEdificio Then Return E_CERTIFICAZIONE.INTERO_EDIFICIO
+            Return E_CERTIFICAZIONE.UI
         End Get
     End Property
 
@@ -65,7 +65,7 @@ Public Class clCalcolaVerificheDiLegge_90
             ' DettagliImpiantoRIF are reloaded only inside this branch, so they share the same
             ' cache condition.
             If RisultatiCertificazioneRIF Is Nothing OrElse RisultatiCertificazioneRIF.GUID_Certificazione <> Me.GUID_Certificazione OrElse RisultatiCertificazioneRIF.GUID_SCENARIO <> Me.GUID_Scenario Then
-                Dim cosaStoCalcolando As E_COSA_CALCOLO = E_COSA_CALCOLO.PER_EdR_di_riferimento
+                Dim cosaStoCalcolando As E_COSA_CALCOLO = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90
                 ' Same settings as the main results, but calculated as the reference building
                 ' (PER_EdR_di_riferimento).
                 RisultatiCertificazioneRIF = New clCertificazione_OUTPUT("", Me.FolderTemp, Me.GUID_Certificazione, _
@@ -81,9 +81,9 @@ Public Class clCalcolaVerificheDiLegge_90
                 ' The project details are loaded as PER_RAPPORTO, and the reference ones below as
                 ' PER_EdR_di_riferimento. CalcolaVerifica_EtaGn compares the two through
                 ' CalcolaVerifica_EnEl.
-                DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(E_COSA_CALCOLO.PER_RAPPORTO, RisultatiCertificazione.StoCalcolando_SCENARIO, RisultatiCertificazione.StoCalcolando_DIAGNOSI, RisultatiCertificazione.GUID_SCENARIO, Me.Edificio, ProgettoCorrente, FolderTemp, False)
+                DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, RisultatiCertificazione.StoCalcolando_SCENARIO, RisultatiCertificazione.StoCalcolando_DIAGNOSI, RisultatiCertificazione.GUID_SCENARIO, Me.Edificio, ProgettoCorrente, FolderTemp, False)
                 DettagliImpianto.CaricaDaXML()
-                DettagliImpiantoRIF = New clSalvataggio_DettagliImpianto_2013(E_COSA_CALCOLO.PER_EdR_di_riferimento, RisultatiCertificazione.StoCalcolando_SCENARIO, RisultatiCertificazione.StoCalcolando_DIAGNOSI, RisultatiCertificazione.GUID_SCENARIO, Me.Edificio, ProgettoCorrente, FolderTemp, False)
+                DettagliImpiantoRIF = New clSalvataggio_DettagliImpianto_2013(E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, RisultatiCertificazione.StoCalcolando_SCENARIO, RisultatiCertificazione.StoCalcolando_DIAGNOSI, RisultatiCertificazione.GUID_SCENARIO, Me.Edificio, ProgettoCorrente, FolderTemp, False)
                 DettagliImpiantoRIF.CaricaDaXML()
             End If
         End If
@@ -96,19 +96,19 @@ Public Class clCalcolaVerificheDiLegge_90
         Dim edificioEnergiaQuasiZero_restoresult As Boolean = False
         If ProgettoCorrente.EdificioEnergiaQuasiZero Then
             'ALLA LEGGE DEL 192 UGUAGLIO L'EDIFICIO ENERGIA QUASI ZERO PER NON DUPLICARE
-            If ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_DI_SINGOLI_ELEMENTI_DISPERDENTI OrElse _
+            If ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro OrElse _
                                                            ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE) Then
                 'NON FACCIO NULLA PER ORA
             Else
                 'SO DOVER CAMBIARE, MEMORIZZO CAMBIO
-                ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NEW_EDIFICI
+                ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                 edificioEnergiaQuasiZero_restoresult = True
             End If
         End If
 
         If RICHIEDE_VERIFICA_Legge90_DLgs199 Then
             If RisultatiCertificazioneDlgs199 Is Nothing OrElse RisultatiCertificazioneDlgs199.GUID_Certificazione <> Me.GUID_Certificazione OrElse RisultatiCertificazioneDlgs199.GUID_SCENARIO <> Me.GUID_Scenario Then
-                Dim cosaStoCalcolando As E_COSA_CALCOLO = E_COSA_CALCOLO.PER_DLGS_199_2021
+                Dim cosaStoCalcolando As E_COSA_CALCOLO = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 RisultatiCertificazioneDlgs199 = New clCertificazione_OUTPUT("", Me.FolderTemp, Me.GUID_Certificazione, _
                                                                          RisultatiCertificazione.StoCalcolandoConComuneTORINO_Legge_192, _
                                                                          RisultatiCertificazione.StoCalcolandoConComuneTRENTO_Legge_192, _
@@ -140,12 +140,12 @@ Public Class clCalcolaVerificheDiLegge_90
         Dim restoresult As Boolean = False
         If ProgettoCorrente.EdificioEnergiaQuasiZero Then
             'ALLA LEGGE DEL 192 UGUAGLIO L'EDIFICIO ENERGIA QUASI ZERO PER NON DUPLICARE
-            If ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_DI_SINGOLI_ELEMENTI_DISPERDENTI OrElse _
+            If ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro OrElse _
                                                            ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE) Then
                 'NON FACCIO NULLA PER ORA
             Else
                 'SO DOVER CAMBIARE, MEMORIZZO CAMBIO
-                ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NEW_EDIFICI
+                ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                 restoresult = True
             End If
         End If
@@ -189,12 +189,12 @@ Public Class clCalcolaVerificheDiLegge_90
         Dim edificioEnergiaQuasiZero_restoresult As Boolean = False
         If ProgettoCorrente.EdificioEnergiaQuasiZero Then
             'ALLA LEGGE DEL 192 UGUAGLIO L'EDIFICIO ENERGIA QUASI ZERO PER NON DUPLICARE
-            If ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_DI_SINGOLI_ELEMENTI_DISPERDENTI OrElse _
+            If ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro OrElse _
                                                            ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE) Then
                 'NON FACCIO NULLA PER ORA
             Else
                 'SO DOVER CAMBIARE, MEMORIZZO CAMBIO
-                ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NEW_EDIFICI
+                ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                 edificioEnergiaQuasiZero_restoresult = True
             End If
         End If
@@ -255,7 +255,7 @@ Public Class clCalcolaVerificheDiLegge_90
                 Case 0, 1
                     IstanzaVerifiche.TrasmittanzaPartizioni.VerificaRichiesta = False
                 Case Else
-                    If ProgettoCorrente.Classificazione = clProgetto.E_CLASSIFICAZIONE.E1_6_poco_seguro_UNI_TS_11300_ Then
+                    If ProgettoCorrente.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1 Then
                         IstanzaVerifiche.TrasmittanzaPartizioni.VerificaRichiesta = False
                     Else
                         IstanzaVerifiche.TrasmittanzaPartizioni.VerificaRichiesta = (Verifiche_STRUTTURE.VerificaU_Partizioni_Interne.Count > 0)
@@ -519,12 +519,12 @@ Public Class clCalcolaVerificheDiLegge_90
         If RICHIEDE_VERIFICA_RegolamentoEdilizio_Milano Then
 
             'EP
-            If (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NEW_EDIFICI _
-                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO _
-                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NUOVA_COSTRUZIONE_E_RICOSTRUZIONE _
-                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_E_RISTRUTTURAZIONE _
-                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_COMPLETA) _
-                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_DI_SINGOLI_ELEMENTI_EDILIZI Then
+            If (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione _
+                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente _
+                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione _
+                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_Ampliamento _
+                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello) _
+                    OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro Then
 
                 IstanzaVerifiche.Milano_Ep.VerificaRichiesta = True
                 IstanzaVerifiche.Milano_Ep.ElementiVerificati = CalcolaVerifica_Ep(True)
@@ -618,7 +618,7 @@ Public Class clCalcolaVerificheDiLegge_90
         Dim verifica As clElementoVerificato
         If soloGlobale = False Then
             verifica = New clElementoVerificato
-            verifica.Tag = E_SERVIZIO.RISCALDAMENTO
+            verifica.Tag = E_SERVIZIO.H
             verifica.Nome = "EPH,nd"
             verifica.Descrizione = "EPH,nd"
             verifica.Valore = RisultatiCertificazione.Ep_invol_H
@@ -634,7 +634,7 @@ Public Class clCalcolaVerificheDiLegge_90
         'EPC,nd
         If soloGlobale = False Then
             verifica = New clElementoVerificato
-            verifica.Tag = E_SERVIZIO.RAFFRESCAMENTO
+            verifica.Tag = E_SERVIZIO.C
             verifica.Nome = "EPC,nd"
             verifica.Descrizione = "EPC,nd"
             verifica.Valore = RisultatiCertificazione.Ep_invol_C
@@ -673,9 +673,9 @@ Public Class clCalcolaVerificheDiLegge_90
         On Error Resume Next
 
         'SOLO PER LA SOSTITUZIONE GENERATORE DEVE ESSERE DA VERIFICARE SE L'IMPIANTO SERVE GENERATORI IN PIù
-        Dim verificaGeneratori As Boolean = ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_UNA_O_PIU_PARTI _
+        Dim verificaGeneratori As Boolean = ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore _
             OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE AndAlso ProgettoCorrente.boolSostituzione_Generatore = True) _
-            OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_DI_SINGOLI_ELEMENTI_DISPERDENTI AndAlso ProgettoCorrente.boolSostituzione_Generatore = True)
+            OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro AndAlso ProgettoCorrente.boolSostituzione_Generatore = True)
 
         'qualora l'impianto sia presente più di una volta
         If verificaGeneratori Then
@@ -714,7 +714,7 @@ Public Class clCalcolaVerificheDiLegge_90
 
         Dim toReturn As New List(Of clElementoVerificato)
 
-        If h_restoresult Then toReturn.Add(MyBase.CalcolaVerifica_Eta(E_SERVIZIO.RISCALDAMENTO, risultati))
+        If h_restoresult Then toReturn.Add(MyBase.CalcolaVerifica_Eta(E_SERVIZIO.H, risultati))
 
         If w_restoresult Then
 
@@ -722,7 +722,7 @@ Public Class clCalcolaVerificheDiLegge_90
                 ' Hot-water efficiency is checked only if the building has a hot-water system and
                 ' a nonzero hot-water index.
                 If risultati.Ep_invol_W <> 0 Then
-                    toReturn.Add(MyBase.CalcolaVerifica_Eta(E_SERVIZIO.ACQUA_CALDA_SANITARIA, risultati))
+                    toReturn.Add(MyBase.CalcolaVerifica_Eta(E_SERVIZIO.W, risultati))
                 End If
             End If
         End If
@@ -733,7 +733,7 @@ Public Class clCalcolaVerificheDiLegge_90
                 ' Cooling efficiency is checked if either the cooling index or its PRO_EFF
                 ' counterpart is nonzero.
                 If risultati.Ep_invol_C <> 0 OrElse risultati.Ep_invol_C_PRO_EFF <> 0 Then
-                    toReturn.Add(MyBase.CalcolaVerifica_Eta(E_SERVIZIO.RAFFRESCAMENTO_CONDIZIONATORE, risultati))
+                    toReturn.Add(MyBase.CalcolaVerifica_Eta(E_SERVIZIO.C, risultati))
                 End If
             End If
         End If
@@ -962,7 +962,7 @@ Public Class clCalcolaVerificheDiLegge_90
         ' generators of the intervention are considered.
         Dim intervento_TrasfImpNonGPL As Boolean = False
         Select Case ProgettoCorrente.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_DI_SINGOLI_ELEMENTI_DISPERDENTI
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 intervento_TrasfImpNonGPL = True
 
             Case clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE
@@ -987,7 +987,7 @@ Public Class clCalcolaVerificheDiLegge_90
 
         Dim intervento_TrasfImpNonGPL As Boolean = False
         Select Case ProgettoCorrente.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_DI_SINGOLI_ELEMENTI_DISPERDENTI
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 intervento_TrasfImpNonGPL = True
 
             Case clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE

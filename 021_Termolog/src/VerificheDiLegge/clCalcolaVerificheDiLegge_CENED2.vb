@@ -56,9 +56,9 @@ Public Class clCalcolaVerificheDiLegge_CENED2
         ' NZEB buildings are prepared against the national NZEB rules. The exception is a CAM
         ' check on plant replacement or global renovation, which keeps its own intervention type.
         If ProgettoCorrente.EdificioEnergiaQuasiZero Then
-            If Not (ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_IMPIANTO_SOSTITUZIONE OrElse ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_GLOBALE)) Then
+            If Not (ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto OrElse ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello)) Then
                 'però solo se non sto verificando CAM per ristrutturazione importante
-                ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NORMATIVA_NAEVLARIX_EdificioEnergiaQuasiZero
+                ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero
                 energiaquaszeroCorrente = True
             End If
         End If
@@ -176,9 +176,9 @@ Public Class clCalcolaVerificheDiLegge_CENED2
         ' Same switch as in PreparaStrutturePerVerifica. energiaquaszeroCorrente is also passed to
         ' the H'T check and used again at the end.
         If ProgettoCorrente.EdificioEnergiaQuasiZero Then
-            If Not (ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_IMPIANTO_SOSTITUZIONE OrElse ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_GLOBALE)) Then
+            If Not (ProgettoCorrente.StoVerificandoCAM AndAlso (ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto OrElse ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello)) Then
                 'però solo se non sto verificando CAM per ristrutturazione importante
-                ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NORMATIVA_NAEVLARIX_EdificioEnergiaQuasiZero
+                ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero
                 energiaquaszeroCorrente = True
             End If
         End If
@@ -245,7 +245,7 @@ Public Class clCalcolaVerificheDiLegge_CENED2
                 Case Else
 
 
-                    If Not (ProgettoCorrente.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.CHIESE) Then
+                    If Not (ProgettoCorrente.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_4_1) Then
                         _v = (Verifiche_STRUTTURE.VerificaU_Partizioni_Interne.Count > 0)
                     Else
                         _v = False
@@ -388,12 +388,12 @@ Public Class clCalcolaVerificheDiLegge_CENED2
             ' RIQUALIFICAZIONE_IMPIANTO_SOSTITUZIONE_NZEB, and never for
             ' RIQUALIFICAZIONE_GLOBALE_NZEB. The type may have been switched to NZEB at the top of
             ' this method, so those buildings always qualify.
-            If Not ((Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NORMATIVA_NAEVLARIX_EdificioEnergiaQuasiZero _
-                    AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.ISTANZA_SEMPLICE _
+            If Not ((Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero _
+                    AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi _
                    AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NUOVA_COSTRUZIONE _
-                   AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO _
-                    AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_IMPIANTO_SOSTITUZIONE_NZEB) _
-                        OrElse ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_GLOBALE_NZEB) Then
+                   AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente _
+                    AndAlso Not ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto) _
+                        OrElse ProgettoCorrente.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello) Then
 
                 IstanzaVerifiche.Milano_Ep.VerificaRichiesta = True
                 ' soloGlobale keeps only EPgl,tot in the list.

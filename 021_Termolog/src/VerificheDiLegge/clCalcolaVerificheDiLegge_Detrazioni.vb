@@ -42,9 +42,9 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
     Protected Overrides ReadOnly Property Cosa_CERTIFICAZIONE As TERMOLOG.Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE
         Get
             If Edificio Is Nothing Then
-                Return ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO
+                Return ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
             ElseIf InteroEdificio Then
-                Return Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO
+                Return Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO
             Else
                 Return Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
             End If
@@ -86,13 +86,13 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
         ' Per-unit structure lists are built only for a whole-building run with independent
         ' heating and more than one unit. Otherwise VerificheStruttureUI stays Nothing, and
         ' CalcolaVerifiche falls back to the single building list.
-        If Me.Cosa_CERTIFICAZIONE = TERMOLOG.Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO Then
+        If Me.Cosa_CERTIFICAZIONE = TERMOLOG.Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO Then
 
             If Edificio.CENTRALIZZATO_Riscaldamento = False Then
                 If Edificio.UnitàImmobiliariSuperbonus.Count > 1 Then
                     VerificheStruttureUI = New List(Of TERMOLOG.Archivi.ElencoStrutturePerVerifica)
                     For Each ui As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliariSuperbonus
-                        Dim verifica_ui As New TERMOLOG.Archivi.ElencoStrutturePerVerifica(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, ui.GUID, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.STRUTTURA, Edificio, ProgettoCorrente, FolderTemp)
+                        Dim verifica_ui As New TERMOLOG.Archivi.ElencoStrutturePerVerifica(Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, ui.GUID, Archivi.ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, Edificio, ProgettoCorrente, FolderTemp)
                         ' Each unit list copies this instance's dictionaries and comparison flags,
                         ' so unit and building checks use the same settings. These must be set
                         ' before PreparaPerVerifica.
@@ -130,7 +130,7 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
             End If
             ' Without a REALIZZAZIONE_COTTURA replacement, the unheated-zone horizontal entry is
             ' cleared. It then reaches CalcolaVerifica_TrasmittanzaDetrazioni as Nothing.
-            If Not Scenario.HaSostituzioneDi(TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.REALIZZAZIONE_COTTURA) Then
+            If Not Scenario.HaSostituzioneDi(TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR) Then
                 If Me.DetrazioniStrutture IsNot Nothing Then
                     Me.DetrazioniStrutture.VerificaU_Media_Strutture_Orizzontali_Opache_ZNR = Nothing
                 End If
@@ -206,7 +206,7 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
             Me.guidCentrale = New List(Of String)
             Me.GUID_Scenario = Me.Scenario.GUID
             For i As Integer = 0 To Me.Scenario.Sostituzioni.Count - 1
-                If Me.Scenario.Sostituzioni.Item(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.RIQUALIFICAZIONE_GENERATORE Then
+                If Me.Scenario.Sostituzioni.Item(i).Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     Me.guidCentrale.Add(Me.Scenario.Sostituzioni.Item(i).GUIDCentraleNuova)
                 End If
             Next

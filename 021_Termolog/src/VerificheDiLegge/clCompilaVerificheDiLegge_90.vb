@@ -313,9 +313,9 @@ Namespace VerificheDiLegge
             Dim CommentoCalcoloPreliminare As String = ""
             ' The note applies to a generator-only replacement. That means replacement of the
             ' generator, or district heating or hot-water work with generator replacement flagged.
-            If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SostituzioneGenerat OrElse
-                (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ImpiantoReteDiTeleriscal AndAlso ProgettoCorrente.boolSostituzione_Generatore) OrElse
-                (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ImpiantiACS AndAlso ProgettoCorrente.boolSostituzione_Generatore) Then
+            If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore OrElse
+                (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto AndAlso ProgettoCorrente.boolSostituzione_Generatore) OrElse
+                (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto AndAlso ProgettoCorrente.boolSostituzione_Generatore) Then
                 CommentoCalcoloPreliminare = "In caso di sola sostituzione del generatore di calore, le verifiche di efficienza media stagionale non sono richieste e si intendono rispettate se l’efficienza dei nuovi generatori è superiore al limite normativo."
             End If
 
@@ -380,9 +380,9 @@ Namespace VerificheDiLegge
                 ' hot-water or district heating work that involves the plant. These two flags are
                 ' read from ClGlobal.prog, not from ProgettoCorrente.
                 If ProgettoCorrente.IsEmiliaRomagna Then
-                    If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione OrElse
-                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ImpiantiACS AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) OrElse
-                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ImpiantoReteDiTeleriscal AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) Then
+                    If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale OrElse
+                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) OrElse
+                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) Then
                         Commento = "Il requisito non si applica nel caso di edifici esistenti il cui consumo standard di acqua calda sanitaria sia minore di 40 litri/giorno"
                     End If
                 End If
@@ -426,9 +426,9 @@ Namespace VerificheDiLegge
             If tmp.VerificaRichiesta Then
                 Dim Commento As String = String.Empty
                 If ProgettoCorrente.IsEmiliaRomagna Then
-                    If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione OrElse
-                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ImpiantiACS AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) OrElse
-                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ImpiantoReteDiTeleriscal AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) Then
+                    If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale OrElse
+                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) OrElse
+                       (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) Then
                         Commento = "Il requisito non si applica nel caso di edifici esistenti il cui consumo standard di acqua calda sanitaria sia minore di 40 litri/giorno"
                     End If
                 End If

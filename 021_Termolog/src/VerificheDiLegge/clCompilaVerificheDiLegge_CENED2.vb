@@ -61,7 +61,7 @@ Namespace VerificheDiLegge
 			On Error Resume Next
 
 			Grid_Verifica.aggiungiRigaPiccola()
-			Grid_Verifica.Titolo(My.Resources.Verifiche_di_legge_secondo & clDati.DECRETO_Da_Enum_a_String(clProgetto.eDECRETO.REGIONE_LOMBARDIA, True) & " - " & NomeUI, "")
+			Grid_Verifica.Titolo(My.Resources.Verifiche_di_legge_secondo & clDati.DECRETO_Da_Enum_a_String(clProgetto.eDECRETO.Legge90_LOMBARDIA, True) & " - " & NomeUI, "")
 			Grid_Verifica.Tabella_Commento(My.Resources.Valori_limite_di_riferimento & LimitiENormative.GETTesto_DaNomeXML(ProgettoCorrente.Limiti) & My.Resources._anno & clFileXML_ULimite_Legge90.Anno_PerColonnaLimiti(ProgettoCorrente))
 			' " - NZEB" is appended only when EdificioEnergiaQuasiZero is set.
 			Grid_Verifica.Tabella_Commento(My.Resources.Tipo_di_intervento & clDati.INTERVENTI_LEGGE90_Da_Enum_a_String(ProgettoCorrente.TipoIntervento_Legge90) & IIf(ProgettoCorrente.EdificioEnergiaQuasiZero, " - NZEB", ""))
@@ -225,7 +225,7 @@ Namespace VerificheDiLegge
                         Dim Commento As String = ""
                         ' The note applies to a plain generator replacement, or to either
                         ' maintenance intervention when boolSostituzione_Generatore is set.
-                        If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Sost_GeneratoreCalore OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Man_StrInvolucro_e_Impianto AndAlso ProgettoCorrente.boolSostituzione_Generatore) OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManStrInvolucroSost_GeneratoreCalore AndAlso ProgettoCorrente.boolSostituzione_Generatore) Then
+                        If ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenzione_straordinaria_o_altro_intervento_su_parte_dell_involucro AndAlso ProgettoCorrente.boolSostituzione_Generatore) OrElse (ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ManutStraordinaria AndAlso ProgettoCorrente.boolSostituzione_Generatore) Then
                             Commento = "In caso di sola sostituzione del generatore di calore, le verifiche di efficienza media stagionale non sono richieste e si intendono rispettate se l’efficienza dei nuovi generatori è superiore al limite normativo."
                         End If
                         ScriviTabella_Verifica(.ElementiVerificati, My.Resources.EFFICIENZA_MEDIA_STAGIONALE, Commento, "")

@@ -103,7 +103,7 @@ Namespace VerificheDiLegge
     Protected Overrides Sub ScriviVerifiche()
       On Error Resume Next
       Grid_Verifica.aggiungiRigaPiccola()
-      Grid_Verifica.Titolo(My.Resources.Verifiche_di_legge_secondo & TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(TERMOLOG.Archivi.clProgetto.eDECRETO.CENED2, True) & " - " & NomeUI, "")
+      Grid_Verifica.Titolo(My.Resources.Verifiche_di_legge_secondo & TERMOLOG.Archivi.clDati.DECRETO_Da_Enum_a_String(TERMOLOG.Archivi.clProgetto.eDECRETO.Legge90_LOMBARDIA, True) & " - " & NomeUI, "")
       Grid_Verifica.Tabella_Commento(My.Resources.Valori_limite_di_riferimento & TERMOLOG.Archivi.LimitiENormative.GETTesto_DaNomeXML(ProgettoCorrente.Limiti) & My.Resources._anno & TERMOLOG.Archivi.clFileXML_ULimite_Legge90.Anno_PerColonnaLimiti(ProgettoCorrente))
       ' The NZEB suffix is appended only for nearly zero energy buildings.
       Grid_Verifica.Tabella_Commento(My.Resources.Tipo_di_intervento & TERMOLOG.Archivi.clDati.INTERVENTI_LEGGE90_Da_Enum_a_String(ProgettoCorrente.TipoIntervento_Legge90) & IIf(ProgettoCorrente.EdificioEnergiaQuasiZero, " - NZEB", ""))

@@ -119,7 +119,7 @@ Public Class ctrAnalisiVerifiche_AreaSerramenti
         Dim LstSerrePresenti As New List(Of Integer)
         For i = 0 To ScenarioCollettivo.Sostituzioni.Count - 1
             With ScenarioCollettivo.Sostituzioni.Item(i)
-                If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Tipo1a1 _
+                If .Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA _
                     AndAlso .TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento Then
 
                     'Potrei sostituire più elementi ante con un solo elemento post

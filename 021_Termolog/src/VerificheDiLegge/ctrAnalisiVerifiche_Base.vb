@@ -180,7 +180,7 @@ Public Class ctrAnalisiVerifiche_Base
         ApriConnessione()
 
         Me.ZoneRiscaldate = New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp)
-        Me.ZoneRiscaldate.RetrieveFromDB(connection, clCollezione_ZoneRiscaldate.E_FILTRO.ZoneRiscaldateUtilizzate, ClGlobal.edificio)
+        Me.ZoneRiscaldate.RetrieveFromDB(connection, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio)
 
         ChiudiConnessione()
 
@@ -198,12 +198,12 @@ Public Class ctrAnalisiVerifiche_Base
         If soloBtrx Then
             inv = CalcolaInvolucro_Btrx(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
         Else
-            inv = CalcolaInvolucro(ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.ClasseEnergetica, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
+            inv = CalcolaInvolucro(ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
         End If
         ' With ancheImpianto the zones come from the plant calculation built on the envelope;
         ' otherwise they are taken straight from the envelope.
         If ancheImpianto Then
-            Dim ris11300 As cl11300 = CalcolaImpianto_Legge90(ClGlobal.E_COSA_CALCOLO.DaDefinire_Prestazione, inv)
+            Dim ris11300 As cl11300 = CalcolaImpianto_Legge90(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, inv)
             Me.ZoneRiscaldate = ris11300.ZoneRiscaldate
             ris11300 = Nothing
         Else
@@ -256,7 +256,7 @@ Public Class ctrAnalisiVerifiche_Base
         If Me.ScenarioCollettivo IsNot Nothing Then
             guidCT = New List(Of String)
             For i As Integer = 0 To Me.ScenarioCollettivo.Sostituzioni.Count - 1
-                If Me.ScenarioCollettivo.Sostituzioni(i).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Centrale Then
+                If Me.ScenarioCollettivo.Sostituzioni(i).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE Then
                     guidCT.Add(Me.ScenarioCollettivo.Sostituzioni(i).GUIDCentraleNuova)
                 End If
             Next
@@ -308,7 +308,7 @@ Public Class ctrAnalisiVerifiche_Base
         If Me.ScenarioCollettivo IsNot Nothing Then
             guidCT = New List(Of String)
             For i As Integer = 0 To Me.ScenarioCollettivo.Sostituzioni.Count - 1
-                If Me.ScenarioCollettivo.Sostituzioni(i).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SolareTermico AndAlso Me.ScenarioCollettivo.Sostituzioni(i).isSolareTermico Then
+                If Me.ScenarioCollettivo.Sostituzioni(i).Tipo = TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO AndAlso Me.ScenarioCollettivo.Sostituzioni(i).isSolareTermico Then
                     guidCT.Add(Me.ScenarioCollettivo.Sostituzioni(i).GUIDSolareTermico)
                 End If
             Next

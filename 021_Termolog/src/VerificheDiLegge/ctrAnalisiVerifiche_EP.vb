@@ -242,9 +242,9 @@ Namespace VerificheDiLegge
       If Not VerificaU_Strutture.ContainsKey(uIGUID) Then
         'Eseguo la verifica
         If uIGUID = edificio.GUID Then
-          VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO, edificio.GUID, ZoneRiscaldate, Nothing))
+          VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, edificio.GUID, ZoneRiscaldate, Nothing))
         Else
-          VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UNITA_IMMOBILIARE, uIGUID, ZoneRiscaldate.Estrai_Zone_DiUI(uIGUID), Nothing))
+          VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, uIGUID, ZoneRiscaldate.Estrai_Zone_DiUI(uIGUID), Nothing))
         End If
       End If
 
@@ -491,7 +491,7 @@ Namespace VerificheDiLegge
       For Each struttura As VerificaUMedia.Struttura_VerificaU In verifica.Strutture
         If struttura.U > limite Then
           Select Case struttura.Verso
-            Case ClGlobal.E_VERSO.Esterno, ClGlobal.E_VERSO.Isolato, ClGlobal.E_VERSO.Terreno
+            Case ClGlobal.E_VERSO.Esterno, ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, ClGlobal.E_VERSO.Terreno
               'EPH,nd considera solo il fabbisogno termico delle strutture verso esterno, isolato o terreno
               ret.Add(struttura.ToString)
           End Select
@@ -806,7 +806,7 @@ Namespace VerificheDiLegge
         elem = Nothing
 
         'Verifica eta
-        elem = GetEta(EfficienzaEta(uIGUID), ClGlobal.E_SERVIZIO.RISCALDAMENTO)
+        elem = GetEta(EfficienzaEta(uIGUID), ClGlobal.E_SERVIZIO.H)
 
         ' A service with no efficiency entry is treated as passing.
         If elem IsNot Nothing Then
@@ -816,7 +816,7 @@ Namespace VerificheDiLegge
           End If
         End If
 
-        elem = GetEta(EfficienzaEta(uIGUID), ClGlobal.E_SERVIZIO.ACQUASANITARIA)
+        elem = GetEta(EfficienzaEta(uIGUID), ClGlobal.E_SERVIZIO.W)
 
         If elem IsNot Nothing Then
           If Not elem.Verificato Then
@@ -825,7 +825,7 @@ Namespace VerificheDiLegge
           End If
         End If
 
-        elem = GetEta(EfficienzaEta(uIGUID), ClGlobal.E_SERVIZIO.RAFFRESCAMENTO)
+        elem = GetEta(EfficienzaEta(uIGUID), ClGlobal.E_SERVIZIO.C)
 
         If elem IsNot Nothing Then
           If Not elem.Verificato Then

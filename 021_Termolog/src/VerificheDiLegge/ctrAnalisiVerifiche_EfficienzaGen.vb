@@ -300,7 +300,7 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
                 ' count. Otherwise every generator of the centrale is considered.
                 If Gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
 
-                If Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pdc_aria OrElse Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pdc_acqua Then
+                If Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                     Dim pdc As clPompaDiCalore = Gen
 
                     ' Only heat pumps that serve heating and have TipoFunzionamento other than 0
@@ -323,10 +323,10 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
             For Each Gen In CenTer.generatori_XML
                 If Gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
 
-                If Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pdc_aria OrElse Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pdc_acqua Then
+                If Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse Gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                     ' Any heat pump in the intervention assigned to domestic hot water triggers
                     ' the COP > 2.6 note.
-                    If Gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Acqua_Calda_Sanitaria Then Return True
+                    If Gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then Return True
                 End If
             Next
         Next
@@ -497,7 +497,7 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
         For Each gen In ct.generatori_XML
             If gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
 
-            If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pdc_acqua OrElse gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pdc_aria Then
+            If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                 nomeGen = gen.NomeGeneratore
                 pn = gen.Pn(False, False)
             End If

@@ -295,12 +295,12 @@ Public Class ctrAnalisiVerifiche_Emilia
         If ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
             With RisultatiCertificazione(tag)
                 If .Ep_invol_H > .Ep_invol_H_limite_PRO AndAlso
-                    EtaUServizioNegativo(verifica, ClGlobal.E_SERVIZIO.Riscaldamento) Then
+                    EtaUServizioNegativo(verifica, ClGlobal.E_SERVIZIO.H) Then
                     SetMessaggioEtaU(2)
                     Exit Sub
                 End If
                 If .Ep_invol_C > .Ep_invol_C_limite_PRO AndAlso
-                    EtaUServizioNegativo(verifica, ClGlobal.E_SERVIZIO.Raffrescamento) Then
+                    EtaUServizioNegativo(verifica, ClGlobal.E_SERVIZIO.C) Then
                     SetMessaggioEtaU(3)
                     Exit Sub
                 End If
@@ -422,11 +422,11 @@ Public Class ctrAnalisiVerifiche_Emilia
         If CT Is Nothing OrElse gen Is Nothing Then Exit Sub
 
         Select Case servizio
-            Case ClGlobal.E_SERVIZIO.Riscaldamento
+            Case ClGlobal.E_SERVIZIO.H
                 CercaSoluzioneH(CT, gen, elementoVerificato)
-            Case ClGlobal.E_SERVIZIO.ACS
+            Case ClGlobal.E_SERVIZIO.W
                 CercaSoluzioneW(CT, gen, elementoVerificato)
-            Case ClGlobal.E_SERVIZIO.Raffrescamento
+            Case ClGlobal.E_SERVIZIO.C
                 CercaSoluzioneC(CT, gen)
         End Select
     End Sub
@@ -477,14 +477,14 @@ Public Class ctrAnalisiVerifiche_Emilia
             Exit Sub
         End If
         If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse
-            gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+            gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 3.0# Then
                 SetMessaggioEtaGn(2, gen.NomeGeneratore)
                 Exit Sub
             End If
         End If
         If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore AndAlso
-            gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+            gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 0.8 Then
                 SetMessaggioEtaGn(3, gen.NomeGeneratore)
                 Exit Sub
@@ -534,14 +534,14 @@ Public Class ctrAnalisiVerifiche_Emilia
             Exit Sub
         End If
         If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse
-            gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+            gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 3.0# Then
                 SetMessaggioEtaGn(6, gen.NomeGeneratore)
                 Exit Sub
             End If
         End If
         If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore AndAlso
-            gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+            gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 0.8 Then
                 SetMessaggioEtaGn(7, gen.NomeGeneratore)
                 Exit Sub
@@ -568,7 +568,7 @@ Public Class ctrAnalisiVerifiche_Emilia
                 'per ogni sistema impiantistico confronto le emissioni
                 SI_W = ClGlobal.edificio.SistemiImpiantistici_W.Find(ramificazione.GUID_SI)
                 If Not SI_W Is Nothing AndAlso SI_W.Distribuzione_E_Analitica Then         'ho accumuli nella rete non solo pdc o pe
-                    If CT.EtaU(ClGlobal.E_SERVIZIO.ACS) < 0.7 Then
+                    If CT.EtaU(ClGlobal.E_SERVIZIO.W) < 0.7 Then
                         si = SI_W.Nome
                         Return True
                     End If

@@ -112,7 +112,7 @@ Partial Class ctrAnalisiVerifiche_Eta
         Me.Grid_Dati.DefaultGridBorderStyle = Syncfusion.Windows.Forms.Grid.GridBorderStyle.Solid
         Me.Grid_Dati.DefaultRowHeight = 18
         resources.ApplyResources(Me.Grid_Dati, "Grid_Dati")
-        Me.Grid_Dati.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.DownThenAcross
+        Me.Grid_Dati.EnterKeyBehavior = Syncfusion.Windows.Forms.Grid.GridDirectionType.Down
         Me.Grid_Dati.ForeColor = System.Drawing.SystemColors.ControlText
         gridCellInfo1.Col = -1
         gridCellInfo1.Row = -1

@@ -219,13 +219,13 @@ Public Class ctrAnalisiVerifiche_Eta
                 elem.InfoAggiuntiva = servig
                 ' Services other than the three keep an empty Text.
                 Select Case servig
-                    Case Archivi.ClGlobal.E_SERVIZIO.Riscaldamento
+                    Case Archivi.ClGlobal.E_SERVIZIO.H
                         elem.Text = My.Resources.Riscaldamento
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.ACS
+                    Case Archivi.ClGlobal.E_SERVIZIO.W
                         elem.Text = My.Resources.Acqua_calda_sanitaria
 
-                    Case Archivi.ClGlobal.E_SERVIZIO.Raffrescamento
+                    Case Archivi.ClGlobal.E_SERVIZIO.C
                         elem.Text = My.Resources.Raffrescamento
 
                 End Select
@@ -290,7 +290,7 @@ Public Class ctrAnalisiVerifiche_Eta
 #Region "Certificazione"
         With RisultatiCertificazione(guidUI)
             Select Case Serv
-                Case Archivi.ClGlobal.E_SERVIZIO.Riscaldamento
+                Case Archivi.ClGlobal.E_SERVIZIO.H
                     Grid_Dati.Item(1, 1).Text = .Ep_invol_H.ToString("N3")
                     Grid_Dati.Item(1, 2).Text = .Ep_invol_H_limite_PRO.ToString("N3")
 
@@ -306,7 +306,7 @@ Public Class ctrAnalisiVerifiche_Eta
                     Grid_Dati.Item(4, 1).Text = .Ep_H_tot.ToString("N3")
                     Grid_Dati.Item(4, 2).Text = .Ep_H_Limite_tot_PRO.ToString("N3")
 
-                Case Archivi.ClGlobal.E_SERVIZIO.ACS
+                Case Archivi.ClGlobal.E_SERVIZIO.W
                     Grid_Dati.Item(1, 1).Text = .Ep_invol_W.ToString("N3")
                     Grid_Dati.Item(1, 2).Text = .Ep_invol_W_limite_PRO.ToString("N3")
 
@@ -319,10 +319,10 @@ Public Class ctrAnalisiVerifiche_Eta
                     Grid_Dati.Item(4, 1).Text = .Ep_W_tot.ToString("N3")
                     Grid_Dati.Item(4, 2).Text = .Ep_W_Limite_tot_PRO.ToString("N3")
 
-                Case Archivi.ClGlobal.E_SERVIZIO.Raffrescamento
+                Case Archivi.ClGlobal.E_SERVIZIO.C
                     ' Cooling EP,nd for the design is calculated here from the zone cooling needs,
                     ' net area and gross volume, while heating and ACS read stored values.
-                    Dim Ep_invol As Single = CSng(clInvolucro.Calcola_Ep_invol_C(Archivi.ClGlobal.E_COSA_CALCOLO.EDIFICIO, .Classificazione,
+                    Dim Ep_invol As Single = CSng(clInvolucro.Calcola_Ep_invol_C(Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, .Classificazione,
                                                                   .QcndZoneRaf, .SNetta_H, .VLordo_H, True))
                     Grid_Dati.Item(1, 1).Text = Ep_invol.ToString("N3")
                     Grid_Dati.Item(1, 2).Text = .Ep_invol_C_limite_PRO.ToString("N3")
@@ -359,13 +359,13 @@ Public Class ctrAnalisiVerifiche_Eta
             Dim leCentral As cl_CollezioneCentraleTermica = CaricaCentrali(guidUI <> ClGlobal.edificio.GUID, guidUI)
 
             Select Case Servizio
-                Case Archivi.ClGlobal.E_SERVIZIO.Riscaldamento
+                Case Archivi.ClGlobal.E_SERVIZIO.H
                     CercaSoluzioneH(leCentral)
 
-                Case Archivi.ClGlobal.E_SERVIZIO.ACS
+                Case Archivi.ClGlobal.E_SERVIZIO.W
                     CercaSoluzioneW(leCentral)
 
-                Case Archivi.ClGlobal.E_SERVIZIO.Raffrescamento
+                Case Archivi.ClGlobal.E_SERVIZIO.C
                     CercaSoluzioneC(leCentral)
 
             End Select
@@ -385,12 +385,12 @@ Public Class ctrAnalisiVerifiche_Eta
         On Error Resume Next
 
         Select Case prog.TipoIntervento_Legge90
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NuovaCostruzione,
-                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.RistrutturazioneImpiantistica,
-                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.RistrutturazoneImportante1_livello,
-                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.RistrutturazoneImportante2_livello,
-                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.DemolizioneRicostruzione,
-                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.Ampliamento
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto,
+                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello,
+                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello,
+                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                 Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente
 
                 Return True
         End Select
@@ -410,13 +410,13 @@ Public Class ctrAnalisiVerifiche_Eta
                 If gen.OggettoIntervento = False Then Continue For
 
                 Select Case s
-                    Case ClGlobal.E_SERVIZIO.Riscaldamento
+                    Case ClGlobal.E_SERVIZIO.H
                         If gen.Serve_H Then Return True
 
-                    Case ClGlobal.E_SERVIZIO.ACS
+                    Case ClGlobal.E_SERVIZIO.W
                         If gen.Serve_W Then Return True
 
-                    Case ClGlobal.E_SERVIZIO.Raffrescamento
+                    Case ClGlobal.E_SERVIZIO.C
                         If gen.Serve_C Then Return True
 
                 End Select
@@ -445,16 +445,16 @@ Public Class ctrAnalisiVerifiche_Eta
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
-                    If .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore AndAlso .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaAcqua_o_combinata Then Continue For
+                    If .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE AndAlso .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then Continue For
 
                     Select Case Servizio
-                        Case ClGlobal.E_SERVIZIO.Riscaldamento
+                        Case ClGlobal.E_SERVIZIO.H
                             If .Serve_H = False Then Continue For
 
-                        Case ClGlobal.E_SERVIZIO.ACS
+                        Case ClGlobal.E_SERVIZIO.W
                             If .Serve_W = False Then Continue For
 
-                        Case Archivi.ClGlobal.E_SERVIZIO.Raffrescamento
+                        Case Archivi.ClGlobal.E_SERVIZIO.C
                             If .Serve_C = False Then Continue For
 
                     End Select
@@ -485,16 +485,16 @@ Public Class ctrAnalisiVerifiche_Eta
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
-                    If .categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore OrElse .categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaAcqua_o_combinata Then Continue For
+                    If .categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse .categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then Continue For
 
                     Select Case Servizio
-                        Case ClGlobal.E_SERVIZIO.Riscaldamento
+                        Case ClGlobal.E_SERVIZIO.H
                             If .Serve_H = False Then Continue For
 
-                        Case ClGlobal.E_SERVIZIO.ACS
+                        Case ClGlobal.E_SERVIZIO.W
                             If .Serve_W = False Then Continue For
 
-                        Case Archivi.ClGlobal.E_SERVIZIO.Raffrescamento
+                        Case Archivi.ClGlobal.E_SERVIZIO.C
                             If .Serve_C = False Then Continue For
 
                     End Select
@@ -522,13 +522,13 @@ Public Class ctrAnalisiVerifiche_Eta
 
         Dim centrale As cl_CentraleTermica = Nothing
         Select Case Servizio
-            Case ClGlobal.E_SERVIZIO.Riscaldamento
+            Case ClGlobal.E_SERVIZIO.H
                 centrale = RisultatiCertificazione(GUID_UI).CentraliTermiche_H.Find(guidCT)
 
-            Case ClGlobal.E_SERVIZIO.ACS
+            Case ClGlobal.E_SERVIZIO.W
                 centrale = RisultatiCertificazione(GUID_UI).CentraliTermiche_W.Find(guidCT)
 
-            Case ClGlobal.E_SERVIZIO.Raffrescamento
+            Case ClGlobal.E_SERVIZIO.C
                 centrale = RisultatiCertificazione(GUID_UI).CentraliTermiche_C.Find(guidCT)
         End Select
         If centrale Is Nothing Then Return 0
@@ -563,19 +563,19 @@ Public Class ctrAnalisiVerifiche_Eta
                     Qnd = 0
 
                     Select Case Servizio
-                        Case ClGlobal.E_SERVIZIO.Riscaldamento
+                        Case ClGlobal.E_SERVIZIO.H
                             For m = 0 To 11
                                 Qnd += .outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(m)
                             Next m
                             etaGen = CSng(.outH.Qgn_out_Stagionale / Qnd)
 
-                        Case ClGlobal.E_SERVIZIO.ACS
+                        Case ClGlobal.E_SERVIZIO.W
                             For m = 0 To 11
                                 Qnd += .outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(m)
                             Next m
                             etaGen = CSng(.outW.Qgn_out_Stagionale / Qnd)
 
-                        Case ClGlobal.E_SERVIZIO.Raffrescamento
+                        Case ClGlobal.E_SERVIZIO.C
                             For m = 0 To 11
                                 Qnd += .outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(m)
                             Next m
@@ -584,13 +584,13 @@ Public Class ctrAnalisiVerifiche_Eta
                     End Select
                 Else
                     Select Case Servizio
-                        Case ClGlobal.E_SERVIZIO.Riscaldamento
+                        Case ClGlobal.E_SERVIZIO.H
                             etaGen = CSng(.outH.Qgn_out_Stagionale / .outH.Qgn_in_Stagionale)
 
-                        Case ClGlobal.E_SERVIZIO.ACS
+                        Case ClGlobal.E_SERVIZIO.W
                             etaGen = CSng(.outW.Qgn_out_Stagionale / .outW.Qgn_in_Stagionale)
 
-                        Case ClGlobal.E_SERVIZIO.Raffrescamento
+                        Case ClGlobal.E_SERVIZIO.C
                             etaGen = CSng(.outC.Qgn_out_Stagionale / .outC.Qgn_in_Stagionale)
 
                     End Select
@@ -724,10 +724,10 @@ Public Class ctrAnalisiVerifiche_Eta
                     ' The brackets are needed because CStr is a VB keyword.
                     For Each [cStr] In r.coll_StruttureAnnegate
                         If [cStr].IDStruttura > 0 Then
-                            Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE = prog.IstanzaProprieta.GetStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.Struttura, [cStr].IDStruttura, False)
+                            Dim struttura As clProprietaProgetto.STRUTTURA_STRUTTURE = prog.IstanzaProprieta.GetStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, [cStr].IDStruttura, False)
                             If struttura IsNot Nothing Then
                                 Select Case struttura.versoEnum
-                                    Case ClGlobal.E_VERSO.Inf, ClGlobal.E_VERSO.Oriz, ClGlobal.E_VERSO.Sup
+                                    Case ClGlobal.E_VERSO.Piano, ClGlobal.E_VERSO.ORIZZONTALE, ClGlobal.E_VERSO.ORIZZONTALE
                                         ' Continue For here continues the loop over embedded
                                         ' structures.
                                         Continue For
@@ -903,7 +903,7 @@ Public Class ctrAnalisiVerifiche_Eta
                 If cSis Is Nothing Then Continue For
 
                 If cSis.Distribuzione_E_Analitica Then
-                    If cen.EtaU(ClGlobal.E_SERVIZIO.ACS) < 0.7 Then
+                    If cen.EtaU(ClGlobal.E_SERVIZIO.W) < 0.7 Then
                         si = cSis.Nome
                         Return True
                     End If
@@ -960,7 +960,7 @@ Public Class ctrAnalisiVerifiche_Eta
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
-                    If .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PompaDiCalore AndAlso .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaAcqua_o_combinata Then Continue For
+                    If .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE AndAlso .categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Then Continue For
 
                     If .Serve_W Then
                         centrale = c.Nome

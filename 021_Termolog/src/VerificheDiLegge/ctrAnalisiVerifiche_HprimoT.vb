@@ -116,7 +116,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
     Private ReadOnly Property CondizioneForte As Boolean
         Get
             Select Case ClGlobal.prog.TipoIntervento_Legge90
-                Case clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_GROSSA_Emax_RE0_improved, clProgetto.E_INTERVENTI_LEGGE90.DEMOLIZIONE_E_RICOSTRUZIONE
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                     Return True
                 Case Else
                     Return False
@@ -266,9 +266,9 @@ Public Class ctrAnalisiVerifiche_HprimoT
             If guid = ClGlobal.edificio.GUID Then
                 ' The building uses the collective scenario over all heated zones. A unit uses the
                 ' single-building mode over only its own zones.
-                Me.Verifica_HprimoT.Add(guid, FrmHprimoT.Verifica_HprimoT(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.SCENARIO_COLLETTIVO_O_SCENARI_OPATIVI, ClGlobal.edificio.GUID, ZoneRiscaldate))
+                Me.Verifica_HprimoT.Add(guid, FrmHprimoT.Verifica_HprimoT(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ClGlobal.edificio.GUID, ZoneRiscaldate))
             Else
-                Me.Verifica_HprimoT.Add(guid, FrmHprimoT.Verifica_HprimoT(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.SINGOLO_EDIFICIO, guid, ZoneRiscaldate.Estrai_Zone_DiUI(guid)))
+                Me.Verifica_HprimoT.Add(guid, FrmHprimoT.Verifica_HprimoT(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, guid, ZoneRiscaldate.Estrai_Zone_DiUI(guid)))
             End If
         End If
 
@@ -279,9 +279,9 @@ Public Class ctrAnalisiVerifiche_HprimoT
 
         If Not Me.VerificaU_Strutture.ContainsKey(guid) Then
             If guid = ClGlobal.edificio.GUID Then
-                Me.VerificaU_Strutture.Add(guid, frmUmedia.Verifica_UMedia(False, True, CondizioneForte, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.SCENARIO_COLLETTIVO_O_SCENARI_OPATIVI, ClGlobal.edificio.GUID, ZoneRiscaldate, Nothing))
+                Me.VerificaU_Strutture.Add(guid, frmUmedia.Verifica_UMedia(False, True, CondizioneForte, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ClGlobal.edificio.GUID, ZoneRiscaldate, Nothing))
             Else
-                Me.VerificaU_Strutture.Add(guid, frmUmedia.Verifica_UMedia(False, True, CondizioneForte, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.SINGOLO_EDIFICIO, guid, ZoneRiscaldate.Estrai_Zone_DiUI(guid), Nothing))
+                Me.VerificaU_Strutture.Add(guid, frmUmedia.Verifica_UMedia(False, True, CondizioneForte, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, guid, ZoneRiscaldate.Estrai_Zone_DiUI(guid), Nothing))
             End If
         End If
 
@@ -595,7 +595,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
         For Each strutturaVerifica In verifica.Strutture
             If strutturaVerifica.U > uLimite Then
                 Select Case strutturaVerifica.Verso
-                    Case ClGlobal.E_VERSO.ESTERNO, ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.NON_RISCALDATO
+                    Case ClGlobal.E_VERSO.ESTERNO, ClGlobal.E_VERSO.TERRENO, ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                         StruttureMaggioreLimite.Add(strutturaVerifica.ToString())
                 End Select
             End If
@@ -618,7 +618,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
             For IndiceStruttura = 1 To ClGlobal.prog.IstanzaProprieta.gb_numStrutture
                 ' gb_Strutture is read from index 1 to gb_numStrutture inclusive.
                 Dim StrutturaElem = ClGlobal.prog.IstanzaProprieta.gb_Strutture(IndiceStruttura)
-                If StrutturaElem.Tipo <> E_TIPO_STRUTTURA.SERRAMENTI_VERTICALI Then Continue For
+                If StrutturaElem.Tipo <> E_TIPO_STRUTTURA.FINESTRA Then Continue For
                 If Me.dispersioni.StrutturaDisperde(StrutturaElem.id, StrutturaElem.Tipo) Then
                     ' Uses the connection opened by CercaSoluzione.
                     If Finestra.Verifica_Ht(StrutturaElem.id, NomeDB, connection) Then Return True
@@ -658,7 +658,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
 
         PreparaPontiPerVerifica()
         ' The category is compared with the enum description, ignoring case.
-        Dim cat_PontiDiSerramento As String = Globale.GetEnumDescription(PonteTermico.E_CATEGORIA_14683.SERRAMENTO).ToLower
+        Dim cat_PontiDiSerramento As String = Globale.GetEnumDescription(PonteTermico.E_CATEGORIA_14683.SERRAMENTI).ToLower
 
         For Each id_pt As Integer In dictPonti.Keys
             Dim pt As PonteTermico = dictPonti(id_pt)

@@ -281,7 +281,7 @@ Partial Public Class ctrAnalisiVerifiche_Impianto
                 ' When ScenarioCollettivo is set, every generator counts, not only those that are
                 ' part of the intervention.
                 If gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
-                If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MACCHINA_FRIGORIFERA OrElse
+                If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
                   gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE Then
                     Dim pdc As clPompaDiCalore = gen
                     If pdc.Serve_H = True Then

@@ -397,7 +397,7 @@ Public Class ctrAnalisiVerifiche_Milano
         ' the message, and message 6 is the fallback.
         Dim E As clElementoVerificato = Nothing
 
-        E = GetEta(EfficienzaEta(GUID), ClGlobal.E_SERVIZIO.Riscaldamento)
+        E = GetEta(EfficienzaEta(GUID), ClGlobal.E_SERVIZIO.H)
         If E IsNot Nothing Then
             If E.Verificato = False Then
                 SetMessaggioGL(3)
@@ -405,7 +405,7 @@ Public Class ctrAnalisiVerifiche_Milano
             End If
         End If
 
-        E = GetEta(EfficienzaEta(GUID), ClGlobal.E_SERVIZIO.ACS)
+        E = GetEta(EfficienzaEta(GUID), ClGlobal.E_SERVIZIO.W)
         If E IsNot Nothing Then
             If E.Verificato = False Then
                 SetMessaggioGL(4)
@@ -413,7 +413,7 @@ Public Class ctrAnalisiVerifiche_Milano
             End If
         End If
 
-        E = GetEta(EfficienzaEta(GUID), ClGlobal.E_SERVIZIO.Raffrescamento)
+        E = GetEta(EfficienzaEta(GUID), ClGlobal.E_SERVIZIO.C)
         If E IsNot Nothing Then
             If E.Verificato = False Then
                 SetMessaggioGL(5)

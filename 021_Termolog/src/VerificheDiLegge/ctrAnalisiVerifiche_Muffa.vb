@@ -304,12 +304,12 @@ Public Class ctrAnalisiVerifiche_Muffa
 
             ' When this condition holds, the analysis treats opaque structures as involved and
             ' goes on to check the bridges.
-            Dim VerificaEsclusa As Boolean = RICHIEDE_VERIFICA_Legge90_HprimoT AndAlso ClGlobal.prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.Costruzione
+            Dim VerificaEsclusa As Boolean = RICHIEDE_VERIFICA_Legge90_HprimoT AndAlso ClGlobal.prog.TipoIntervento_Legge90 <> clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
 
             If VerificaEsclusa Then Return True
 
             ' Volume increases are checked on U, and every other intervention type on Ht.
-            Dim CalcoloTrasmittanze As Boolean = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.AumentoVolume
+            Dim CalcoloTrasmittanze As Boolean = ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.ampliamenti_con_nuovo_volume_climatizzato
 
             ' Structures are indexed from 1 to gb_numStrutture. The scan stops at the first
             ' dispersing structure whose type check returns True.
@@ -319,13 +319,13 @@ Public Class ctrAnalisiVerifiche_Muffa
 
                 ' componenteOpaco entries are skipped here. Roofs, partitions and windows never
                 ' make the result True.
-                If struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.componenteOpaco Then Continue For
+                If struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Continue For
 
                 If Not dispersioni.StrutturaDisperde(struttura.id, struttura.Tipo) Then Continue For
 
                 Select Case struttura.Tipo
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.muriEsterni, clProprietaProgetto.E_TIPO_STRUTTURA.terra
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
 
                         If CalcoloTrasmittanze Then
 
@@ -350,7 +350,7 @@ Public Class ctrAnalisiVerifiche_Muffa
 
                         End If
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.pavimenti
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
 
                         If CalcoloTrasmittanze Then
 
@@ -362,13 +362,13 @@ Public Class ctrAnalisiVerifiche_Muffa
 
                         End If
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.tetti
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.TETTO
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.divisori
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.Divisorio_Verticale
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.serramenti
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.componenteOpaco
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
 
 
                 End Select
@@ -404,8 +404,8 @@ Public Class ctrAnalisiVerifiche_Muffa
         ' The whole-building entry uses RISL and every other unit uses RISE.
         Dim Certificazione As E_CERTIFICAZIONE = If(
             GuidUI = ClGlobal.edificio.GUID,
-            E_CERTIFICAZIONE.RISL,
-            E_CERTIFICAZIONE.RISE)
+            E_CERTIFICAZIONE.INTERO_EDIFICIO,
+            E_CERTIFICAZIONE.UI)
 
         For Each id In dic.Keys
 
@@ -449,7 +449,7 @@ Public Class ctrAnalisiVerifiche_Muffa
         ponteDiSerramento = False
 
         ' Categories are compared in lower case against the description of the window category.
-        Dim serramento As String = Globale.GetEnumDescription(PonteTermico.E_CATEGORIA_14683.serramento).ToLower
+        Dim serramento As String = Globale.GetEnumDescription(PonteTermico.E_CATEGORIA_14683.SERRAMENTI).ToLower
 
         Dim ElencoSostituzioniPonti As New List(Of Integer)
 
@@ -459,7 +459,7 @@ Public Class ctrAnalisiVerifiche_Muffa
 
             With ScenarioCollettivo.Sostituzioni(i)
 
-                If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.opera AndAlso .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.strutturaRaccordo Then
+                If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
 
                     If Not ElencoSostituzioniPonti.Contains(.IdDopo) Then ElencoSostituzioniPonti.Add(.IdDopo)
 
@@ -499,7 +499,7 @@ Public Class ctrAnalisiVerifiche_Muffa
 
             With ScenarioCollettivo.Sostituzioni(i)
 
-                If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.opera AndAlso .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.strutturaRaccordo Then
+                If .Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA AndAlso .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
 
                     If Not ElencoSostituzioniPonti.Contains(.IdPrima) Then ElencoSostituzioniPonti.Add(.IdPrima)
 
@@ -513,7 +513,7 @@ Public Class ctrAnalisiVerifiche_Muffa
 
             If ElencoSostituzioniPonti.Contains(ponte.Id) Then
 
-                Dim lista = dispersioni.GetDispersioniStruttura(ponte.Id, clProprietaProgetto.E_TIPO_STRUTTURA.componenteOpaco)
+                Dim lista = dispersioni.GetDispersioniStruttura(ponte.Id, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE)
 
                 Dim listanonsost = From x As clDispersione_11300 In lista Where x.NonSostituibile
 
@@ -545,7 +545,7 @@ Public Class ctrAnalisiVerifiche_Muffa
 
             If ElencoSostituzioniPonti.Contains(ponte.Id) Then
 
-                Dim lista = dispersioni.GetDispersioniStruttura(ponte.Id, clProprietaProgetto.E_TIPO_STRUTTURA.componenteOpaco)
+                Dim lista = dispersioni.GetDispersioniStruttura(ponte.Id, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE)
 
                 Dim listanonsost = From x As clDispersione_11300 In lista Where x.NonSostituibile
 
@@ -583,9 +583,9 @@ Public Class ctrAnalisiVerifiche_Muffa
             If frm Is Nothing Then Return
 
             'allora è bloccato, lo sblocco
-            clCollezioneDispersioni_11300.SetNonSostituibile(btnSblocca.Tag, clProprietaProgetto.E_TIPO_STRUTTURA.componenteOpaco, False, NomeDB, connection)
+            clCollezioneDispersioni_11300.SetNonSostituibile(btnSblocca.Tag, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, False, NomeDB, connection)
 
-            Dim lista = dispersioni.GetDispersioniStruttura(id, clProprietaProgetto.E_TIPO_STRUTTURA.componenteOpaco)
+            Dim lista = dispersioni.GetDispersioniStruttura(id, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE)
 
             Dim listanonsost = From x As clDispersione_11300 In lista Where x.NonSostituibile
 

@@ -251,9 +251,9 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
                     If guidUI = ClGlobal.edificio.GUID Then
                         ' The building check uses all heated zones, while a unit check uses only
                         ' the zones extracted for that unit.
-                        Me.VerificaU_Strutture.Add(guidUI, frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.CERT_EDIFICIO, ClGlobal.edificio.GUID, Me.ZoneRiscaldate, Nothing))
+                        Me.VerificaU_Strutture.Add(guidUI, frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ClGlobal.edificio.GUID, Me.ZoneRiscaldate, Nothing))
                     Else
-                        Me.VerificaU_Strutture.Add(guidUI, frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.CERT_UI, guidUI, Me.ZoneRiscaldate.Estrai_Zone_DiUI(guidUI), Nothing))
+                        Me.VerificaU_Strutture.Add(guidUI, frmUmedia.Verifica_UMedia(False, False, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, guidUI, Me.ZoneRiscaldate.Estrai_Zone_DiUI(guidUI), Nothing))
                     End If
 
                     ' Limits are assigned only when the entry is first created. No limit is

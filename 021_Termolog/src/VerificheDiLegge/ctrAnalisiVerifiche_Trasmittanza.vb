@@ -172,9 +172,9 @@ Namespace VerificheDiLegge
             If Not VerificaU_Strutture.ContainsKey(sGUID) Then
                 Select Case sGUID
                     Case Archivi.ClGlobal.edificio.GUID
-                        VerificaU_Strutture.Add(sGUID, frmUmedia.Verifica_UMedia(VerificaPerDetrazioni, VerificaPerDetrazioni, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO, Archivi.ClGlobal.edificio.GUID, ZoneRiscaldate, Nothing))
+                        VerificaU_Strutture.Add(sGUID, frmUmedia.Verifica_UMedia(VerificaPerDetrazioni, VerificaPerDetrazioni, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, Archivi.ClGlobal.edificio.GUID, ZoneRiscaldate, Nothing))
                     Case Else
-                        VerificaU_Strutture.Add(sGUID, frmUmedia.Verifica_UMedia(VerificaPerDetrazioni, VerificaPerDetrazioni, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UNITA_IMMOBILIARE, sGUID, ZoneRiscaldate.Estrai_Zone_DiUI(sGUID), Nothing))
+                        VerificaU_Strutture.Add(sGUID, frmUmedia.Verifica_UMedia(VerificaPerDetrazioni, VerificaPerDetrazioni, False, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, sGUID, ZoneRiscaldate.Estrai_Zone_DiUI(sGUID), Nothing))
                 End Select
             End If
             cmbTipo.BeginUpdate()
@@ -343,7 +343,7 @@ Namespace VerificheDiLegge
         Private Function PonteDiSerramento(verifica As VerificaUMedia.VerificaU, ByRef ponte As VerificaUMedia.Struttura_VerificaU) As Boolean
             On Error Resume Next
             PreparaPontiPerVerifica()
-            Dim descrSerramento = Archivi.Globale.GetEnumDescription(Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.PONTE_DI_SERRAMENTO).ToLower
+            Dim descrSerramento = Archivi.Globale.GetEnumDescription(Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.SERRAMENTI).ToLower
             For Each s In verifica.Ponti
                 If dictPonti.ContainsKey(s.ID) Then
                     If dictPonti(s.ID).Categoria.ToLower = descrSerramento Then
@@ -398,7 +398,7 @@ Namespace VerificheDiLegge
             On Error Resume Next
             For i As Integer = 0 To ScenarioCollettivo.Sostituzioni.Count - 1
                 With ScenarioCollettivo.Sostituzioni(i)
-                    If .Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione AndAlso .TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico Then
+                    If .Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Sostituzione AndAlso .TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE Then
                         If IDponte = .IdDopo Then
                             Return True
                         End If

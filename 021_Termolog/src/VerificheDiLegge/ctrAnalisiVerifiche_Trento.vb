@@ -108,9 +108,9 @@ Public Class ctrAnalisiVerifiche_Trento
             Dim sUI As String = GUID_UI
             Dim ris As clCertificazione_OUTPUT = RisultatiCertificazione(sUI)
             Select Case ServizioMaggiore(ris)
-                Case clDati.E_SINGOLO_SERVIZIO.HEATING : SetMessaggio(1)
-                Case clDati.E_SINGOLO_SERVIZIO.DHW : SetMessaggio(2)
-                Case clDati.E_SINGOLO_SERVIZIO.VENTILATION : SetMessaggio(3)
+                Case clDati.E_SINGOLO_SERVIZIO.H : SetMessaggio(1)
+                Case clDati.E_SINGOLO_SERVIZIO.W : SetMessaggio(2)
+                Case clDati.E_SINGOLO_SERVIZIO.V : SetMessaggio(3)
             End Select
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
@@ -119,16 +119,16 @@ Public Class ctrAnalisiVerifiche_Trento
     Private Function ServizioMaggiore(ris As clCertificazione_OUTPUT) As clDati.E_SINGOLO_SERVIZIO
         On Error Resume Next
 
-        If ris Is Nothing Then Return clDati.E_SINGOLO_SERVIZIO.NONE
-        If ris.Certificazione_Legge90_TRENTO Is Nothing Then Return clDati.E_SINGOLO_SERVIZIO.NONE
+        If ris Is Nothing Then Return clDati.E_SINGOLO_SERVIZIO.ALTRO
+        If ris.Certificazione_Legge90_TRENTO Is Nothing Then Return clDati.E_SINGOLO_SERVIZIO.ALTRO
 
         ' Each case needs a value strictly greater than both others, so a tie for the top spot
         ' matches none: H=50, W=50, V=10 gives NONE and the solution text stays empty.
         Select Case True
-            Case ris.Qp_H_nren_TRENTO > ris.Qp_W_nren_TRENTO AndAlso ris.Qp_H_nren_TRENTO > ris.Qp_V_nren_TRENTO : Return clDati.E_SINGOLO_SERVIZIO.HEATING
-            Case ris.Qp_W_nren_TRENTO > ris.Qp_H_nren_TRENTO AndAlso ris.Qp_W_nren_TRENTO > ris.Qp_V_nren_TRENTO : Return clDati.E_SINGOLO_SERVIZIO.DHW
-            Case ris.Qp_V_nren_TRENTO > ris.Qp_W_nren_TRENTO AndAlso ris.Qp_V_nren_TRENTO > ris.Qp_H_nren_TRENTO : Return clDati.E_SINGOLO_SERVIZIO.VENTILATION
-            Case Else : Return clDati.E_SINGOLO_SERVIZIO.NONE
+            Case ris.Qp_H_nren_TRENTO > ris.Qp_W_nren_TRENTO AndAlso ris.Qp_H_nren_TRENTO > ris.Qp_V_nren_TRENTO : Return clDati.E_SINGOLO_SERVIZIO.H
+            Case ris.Qp_W_nren_TRENTO > ris.Qp_H_nren_TRENTO AndAlso ris.Qp_W_nren_TRENTO > ris.Qp_V_nren_TRENTO : Return clDati.E_SINGOLO_SERVIZIO.W
+            Case ris.Qp_V_nren_TRENTO > ris.Qp_W_nren_TRENTO AndAlso ris.Qp_V_nren_TRENTO > ris.Qp_H_nren_TRENTO : Return clDati.E_SINGOLO_SERVIZIO.V
+            Case Else : Return clDati.E_SINGOLO_SERVIZIO.ALTRO
         End Select
     End Function
     Private Sub SetMessaggio(i As Integer)

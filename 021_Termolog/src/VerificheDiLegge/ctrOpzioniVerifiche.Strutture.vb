@@ -83,26 +83,26 @@ Partial Public Class frmOpzioniVerifiche
         End If
 
         ' The structures step is hidden only for first- and second-level major renovations.
-        ctrStrutture.Skip = ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPORTANTE_SECONDO_LIVELLO OrElse
-                            ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPORTANTE_PRIMO_LIVELLO
+        ctrStrutture.Skip = ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello OrElse
+                            ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
 
         Select Case ClGlobal.prog.TipoIntervento_Legge90
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.REQUISITI_MINIMI,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.REQUISITI_MINIMI_AMPLIAMENTO_VOLUMETRICO,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NUOVA_COSTRUIZIONE_o_demolizione_e_ricostruzione,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPORTANTE_SECONDO_LIVELLO,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.EDIFICO_ZERO_EMISSIONI
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero
 
                 ctrGeneratori.Skip = False
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.IMPIANTO_TERMICO_SERIALE,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQ_IMPIANTO_CENTRALIZZATO_IN_AUTONOMO_Emilia_romagna
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.VariazFunzImpianto
 
                 ctrGeneratori.Skip = Not ClGlobal.prog.IsEmiliaRomagna
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPIANTO_TERMICO_SENZA_MODIFICA_Emilia_romagna,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NUOVO_IMPIANTO_TERMICO_Emilia_romagna
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.ImpiantoTermico,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.Nuova_installazione
 
                 If ClGlobal.prog.boolIntervento_Coinvolge_Impianto Then
                     ctrGeneratori.Skip = False
@@ -114,7 +114,7 @@ Partial Public Class frmOpzioniVerifiche
                     End If
                 End If
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_IMPORTANTE_PRIMO_LIVELLO
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
                 ctrGeneratori.Skip = False
             ' Any other intervention type leaves ctrGeneratori.Skip as it was.
             Case Else
@@ -324,7 +324,7 @@ Partial Public Class frmOpzioniVerifiche
         ' out, so the generators step is shown and the structures step is not skipped. The real
         ' type is put back right after, leaving the project unchanged.
         If ClGlobal.prog.EdificioEnergiaQuasiZero Then
-            ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.REQUISITI_MINIMI
+            ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
             ForzaNuoviEdifici = True
         End If
         SettaTab_RispettoIntervento()

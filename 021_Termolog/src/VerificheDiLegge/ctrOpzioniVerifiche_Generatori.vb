@@ -171,7 +171,7 @@ Public Class ctrOpzioniVerifiche_Generatori
 
         ' The order of this array fixes the order of the groups. MostraGeneratori_Relazione uses
         ' the same list to hide groups left empty.
-        For Each servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica In {cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HC, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_C, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_CW}
+        For Each servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica In {cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW}
             Dim nService As New Node
             nService.Style = pStileBoldConBordo
             nService.Text = cl_CentraleTermica.Servizio_DaEnum_aString(servizio).ToUpper
@@ -180,17 +180,17 @@ Public Class ctrOpzioniVerifiche_Generatori
             ' MostraGeneratori_Relazione finds the parent group by this "X" & enum name.
             nService.Name = "X" & servizio.ToString
             Select Case servizio
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_H
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     nService.Image = My.Resources.riscaldamento_16
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_W
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     nService.Image = My.Resources.acs_16
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HW
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                     nService.Image = My.Resources.riscaldamento_16
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_C
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     nService.Image = My.Resources.raffrescamento16
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HC
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     nService.Image = My.Resources.riscaldamento_16
-                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_CW
+                Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                     nService.Image = My.Resources.riscaldamento_16
             End Select
             nService.Selectable = False
@@ -222,7 +222,7 @@ Public Class ctrOpzioniVerifiche_Generatori
             If ScenarioCollettivo Is Nothing Then Exit Sub
             For Each sostituzione In ScenarioCollettivo.Sostituzioni
                 Select Case sostituzione.Tipo
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.CentraleTermica__Certificabile_
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                         Dim centrale = ClGlobal.edificio.CentraliTermiche.Find(sostituzione.GUIDCentraleNuova)
                         If centrale IsNot Nothing Then elencoCT.Add(centrale)
                 End Select
@@ -237,7 +237,7 @@ Public Class ctrOpzioniVerifiche_Generatori
         ' generator among them is enough.
         For Each centrale In elencoCT
             If centrale.Serve_H OrElse centrale.Serve_W Then
-                If centrale.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO_NON_DIRETTO) Then
+                If centrale.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO) Then
                     UsoTeleriscaldamentoHW = True
                     Exit For
                 End If
@@ -397,21 +397,21 @@ Public Class ctrOpzioniVerifiche_Generatori
                     nodoCT.Image = My.Resources.raffrescamento_generazione16
                 End If
 
-                If elencoCT.GetServiziCentraleIbrida(elencoCT(Idx)) = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HW Then
-                    foundServices = Albero.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HW.ToString, True)
+                If elencoCT.GetServiziCentraleIbrida(elencoCT(Idx)) = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
+                    foundServices = Albero.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW.ToString, True)
                 Else
-                    foundServices = Albero.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_CW.ToString, True)
+                    foundServices = Albero.Nodes.Find("X" & cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW.ToString, True)
                 End If
                 If foundServices.Length > 0 Then ParentNode = foundServices(0)
             Else
                 Select Case ct.Servizio
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_C
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                         nodoCT.Image = My.Resources.raffrescamento_generazione16
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_H
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                         nodoCT.Image = My.Resources.riscaldamento_generazione16
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HC
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                         nodoCT.Image = My.Resources.riscaldamento_generazione16
-                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_W
+                    Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         nodoCT.Image = My.Resources.acs_generazione16
 
                 End Select
@@ -439,7 +439,7 @@ Public Class ctrOpzioniVerifiche_Generatori
                     ' Inside a shared hybrid node, a reversible heat pump linked by
                     ' GUIDPDCReversibile is hidden rather than left out, so it is still saved with
                     ' the rest.
-                    If Not NodoDaAggiungere AndAlso (gen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA OrElse gen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_GASOLIO_PDC) Then
+                    If Not NodoDaAggiungere AndAlso (gen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse gen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then
 
                         If gen.GUIDPDCReversibile <> "" AndAlso gen.boolReversibile Then
                             nodoAggiunto = True
@@ -460,7 +460,7 @@ Public Class ctrOpzioniVerifiche_Generatori
                         End If
                     End If
                     Select Case gen.Categoria
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_GASOLIO_PDC
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                             Dim infoGenXML_pdc = CType(infoGenXML, clPompaDiCalore)
                             If nGen.Cells(6).HostedControl IsNot Nothing Then
                                 CType(nGen.Cells(6).HostedControl, RensaTra.Controlli.LogicalTextBox).Value = infoGenXML_pdc.CopGueNominale
@@ -470,14 +470,14 @@ Public Class ctrOpzioniVerifiche_Generatori
                                 ' The EER column shows RAFF_EER(0) for electric heat pumps and
                                 ' RAFF_GUE for gas ones; RegistraNodo_Generatore writes them back
                                 ' the same way.
-                                If gen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA Then
+                                If gen.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                                     CType(nGen.Cells(7).HostedControl, RensaTra.Controlli.LogicalTextBox).Value = infoGenXML_pdc.RAFF_EER(0)
                                 Else
                                     CType(nGen.Cells(7).HostedControl, RensaTra.Controlli.LogicalTextBox).Value = infoGenXML_pdc.RAFF_GUE
                                 End If
                             End If
 
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_STANDARD_A_GAS
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                             Dim infoGenXML_caldaia = CType(infoGenXML, clGeneratore_Gas_CombustibileFossile)
                             Dim modalita As Boolean = infoGenXML_caldaia.MetodoCalcolo_GeneratoreDiRelazione <> 0
                             If modalita Then
@@ -528,7 +528,7 @@ Public Class ctrOpzioniVerifiche_Generatori
         clHelperDBSqlCE.ChiudiDB(conn)
         conn = Nothing
 
-        For Each servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica In {cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HC, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_C, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.S_CW}
+        For Each servizio As cl_CentraleTermica.E_SERVIZIO_Centrale_Termica In {cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW}
             Dim nService = Albero.Nodes.Find("X" & servizio.ToString, False)
             If nService.Length > 0 Then
                 ' Groups without plants are hidden.
@@ -579,11 +579,11 @@ Public Class ctrOpzioniVerifiche_Generatori
 
         'rend100, rend 30 (3 e 4)
         Select Case infoGen.Categoria
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_STANDARD_A_GAS
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 SetNodoEta(nodoGen, 3)
                 SetNodoEta(nodoGen, 4)
                 SetNodoEta(nodoGen, 5)
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_GASOLIO_PDC
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                 Dim GenXML = infoGen.GetGeneratoreXML(ClGlobal.prog)
                 ' Cell 6 (COP/GUE) is created only for a heat pump serving heating or hot water,
                 ' and cell 7 (EER) only for one serving cooling. A cell left empty is skipped on
@@ -617,19 +617,19 @@ Public Class ctrOpzioniVerifiche_Generatori
 
 
         Select Case genXML.categoria
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_STANDARD_A_GAS
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 Dim genXML_caldaia = CType(genXML, clGeneratore_Gas_CombustibileFossile)
 
                 If nodoStru.Cells(3).HostedControl IsNot Nothing AndAlso nodoStru.Cells(3).HostedControl.Enabled Then genXML_caldaia.SetEta100(CType(nodoStru.Cells(3).HostedControl, RensaTra.Controlli.LogicalTextBox).Value)
                 If nodoStru.Cells(4).HostedControl IsNot Nothing AndAlso nodoStru.Cells(4).HostedControl.Enabled Then genXML_caldaia.SetEta30(CType(nodoStru.Cells(4).HostedControl, RensaTra.Controlli.LogicalTextBox).Value)
                 If nodoStru.Cells(5).HostedControl IsNot Nothing Then genXML_caldaia.etaS = CType(nodoStru.Cells(5).HostedControl, RensaTra.Controlli.LogicalTextBox).Value
 
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GAS_GASOLIO_PDC
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                 Dim genXML_pdc = CType(genXML, clPompaDiCalore)
 
                 If nodoStru.Cells(6).HostedControl IsNot Nothing Then genXML_pdc.CopGueNominale = CType(nodoStru.Cells(6).HostedControl, RensaTra.Controlli.LogicalTextBox).Value
                 If nodoStru.Cells(7).HostedControl IsNot Nothing Then
-                    If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ELETTRICA Then
+                    If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                         genXML_pdc.RAFF_EER(0) = CType(nodoStru.Cells(7).HostedControl, RensaTra.Controlli.LogicalTextBox).Value
                     Else
                         genXML_pdc.RAFF_GUE = CType(nodoStru.Cells(7).HostedControl, RensaTra.Controlli.LogicalTextBox).Value
@@ -719,19 +719,19 @@ Public Class ctrOpzioniVerifiche_Generatori
         ' On Error Resume Next, an error does not skip it.
         Dim TipoInterventoClone = ClGlobal.prog.TipoIntervento_Legge90
         If ClGlobal.prog.EdificioEnergiaQuasiZero Then
-            ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_1_liv
+            ClGlobal.prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
             cambiatoEdificioEnergiaQuasiZero = True
         End If
 
         If Not ClGlobal.prog.SoloCERTIFICAZIONE Then
 
             Select Case ClGlobal.prog.TipoIntervento_Legge90
-                Case clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_1_liv, clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione, clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione___Energia_Quasi_Ze,
-                     clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_1_liv_per_la_EQZ, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione, clProgetto.E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero,
+                     clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale
                     lblGeneratoriRelx.Text = "La verifica di efficienza media globale stagionale riguarda tutti i servizi e tutti gli impianti presenti nell’edificio."
-                Case clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_impianto_fino_a__10kW, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_impianto_oltre__10kW
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto, clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                     lblGeneratoriRelx.Text = "La verifica di efficienza media globale stagionale riguarda tutti i servizi e tutti gli impianti presenti nell’edificio."
-                Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno_dei_precedenti, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_2_liv
+                Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno, clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                     If ClGlobal.prog.boolIntervento_Coinvolge_Impianto Then
                         lblGeneratoriRelx.Text = "La verifica di efficienza media globale stagionale riguarda tutti i servizi e tutti gli impianti presenti nell’edificio."
                     Else
@@ -739,7 +739,7 @@ Public Class ctrOpzioniVerifiche_Generatori
                             lblGeneratoriRelx.Text = "Seleziona quali generatori sottoporre a verifica e visualizza e aggiorna i dati richiesti per le verifiche. Verranno effettuate le verifiche previste in funzione del tipo di intervento indicato nella sezione Dati intervento."
                         End If
                     End If
-                Case clProgetto.E_INTERVENTI_LEGGE90.Accorpamento_di_impianti
+                Case clProgetto.E_INTERVENTI_LEGGE90.VariazFunzImpianto
                     lblGeneratoriRelx.Text = "Seleziona quali generatori sottoporre a verifica e visualizza e aggiorna i dati richiesti per le verifiche. Verranno effettuate le verifiche previste in funzione del tipo di intervento indicato nella sezione Dati intervento."
             End Select
         End If
@@ -757,11 +757,11 @@ Public Class ctrOpzioniVerifiche_Generatori
             Dim mostra_nuovo As Boolean = True
 
             Select Case ClGlobal.prog.TipoIntervento_Legge90
-                Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno_dei_precedenti, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_2_liv
+                Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno, clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                     If ClGlobal.prog.boolSostituzione_Generatore Then
                         mostra_nuovo = False
                     End If
-                Case clProgetto.E_INTERVENTI_LEGGE90.Accorpamento_di_impianti
+                Case clProgetto.E_INTERVENTI_LEGGE90.VariazFunzImpianto
                     mostra_nuovo = False
             End Select
 
@@ -865,28 +865,28 @@ Public Class ctrOpzioniVerifiche_Generatori
         ' SettaGeneratori_RispettoIntervento, but here on a local copy so the project is not
         ' touched.
         Dim TipoInterventoClone = ClGlobal.prog.TipoIntervento_Legge90
-        If ClGlobal.prog.EdificioEnergiaQuasiZero Then TipoInterventoClone = clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_1_liv
+        If ClGlobal.prog.EdificioEnergiaQuasiZero Then TipoInterventoClone = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
 
         Dim risultato As Boolean = True
         ' The types that demand a marked generator here are the ones for which
         ' SettaGeneratori_RispettoIntervento shows the per-generator columns, so keep both lists
         ' in step. The SuperBonus designer must also mark one for the whole-building types.
         Select Case TipoInterventoClone
-            Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno_dei_precedenti, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_2_liv
+            Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno, clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 If ClGlobal.prog.boolSostituzione_Generatore Then risultato = False
-            Case clProgetto.E_INTERVENTI_LEGGE90.Accorpamento_di_impianti
+            Case clProgetto.E_INTERVENTI_LEGGE90.VariazFunzImpianto
                 risultato = False
         End Select
 
 
         If ClGlobal.prog.SuperBonusProgettista Then
             Select Case TipoInterventoClone
-                Case clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_1_liv, clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione, clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione___Energia_Quasi_Ze,
-                 clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_1_liv_per_la_EQZ, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, clProgetto.E_INTERVENTI_LEGGE90.Nuova_Costruzione, clProgetto.E_INTERVENTI_LEGGE90.ProgettoEnergiaQuasiZero,
+                 clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_totale
                     risultato = False
-                Case clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_impianto_fino_a__10kW, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_impianto_oltre__10kW
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto, clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                     risultato = False
-                Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno_dei_precedenti, clProgetto.E_INTERVENTI_LEGGE90.Ristrutturazione_importante_2_liv
+                Case clProgetto.E_INTERVENTI_LEGGE90.Nessuno, clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                     If ClGlobal.prog.boolIntervento_Coinvolge_Impianto Then risultato = False
             End Select
 

@@ -245,7 +245,7 @@ Partial Class ctrOpzioniVerifiche_Relazione
         Me.cmbTrasmittanzaPiemonte.BackColor = System.Drawing.Color.White
         Me.cmbTrasmittanzaPiemonte.ForeColor = System.Drawing.Color.Black
         Me.cmbTrasmittanzaPiemonte.Highlighted = False
-        Me.cmbTrasmittanzaPiemonte.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Normale
+        Me.cmbTrasmittanzaPiemonte.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Testo
         Me.cmbTrasmittanzaPiemonte.Name = "cmbTrasmittanzaPiemonte"
         Me.cmbTrasmittanzaPiemonte.TipDistanza = 7
         Me.cmbTrasmittanzaPiemonte.TipVisibile = False
@@ -286,7 +286,7 @@ Partial Class ctrOpzioniVerifiche_Relazione
         Me.PanelTipoIntervento.SetColumnSpan(Me.cmbIntervento, 5)
         resources.ApplyResources(Me.cmbIntervento, "cmbIntervento")
         Me.cmbIntervento.ForeColor = System.Drawing.Color.Black
-        Me.cmbIntervento.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Normale
+        Me.cmbIntervento.Modalita = RensaTra.Controlli.LogicalHighlighted.Modalità.Testo
         Me.cmbIntervento.Name = "cmbIntervento"
         Me.cmbIntervento.TipDistanza = 7
         Me.cmbIntervento.TipVisibile = False

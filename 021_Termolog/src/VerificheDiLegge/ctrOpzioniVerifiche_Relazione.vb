@@ -374,19 +374,19 @@ Public Class ctrOpzioniVerifiche_Relazione
 
         ' Each type loads only the flags it uses. The other checkboxes keep whatever state they
         ' already had.
-        If Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Primo_Livello Or _
-            Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Secondo_Livello Then
+        If Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Or _
+            Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello Then
             Me.ChkristrRilevante.Checked = Archivi.ClGlobal.prog.boolRistrutturazione_Rilevante
             Me.ChkCoinvolgeImpianto.Checked = Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto
             Me.ChkSoloGeneratore.Checked = Archivi.ClGlobal.prog.boolSostituzione_Generatore
 
         Else
-            If Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_SOPRaeELO_SOTTO_TERRA Or _
-                Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_E_INSTALLA_IMPIANTO Or _
-                Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RESTAURO_E_RISAN_CONSERVATIVO Or Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_EDILIZIA_PARZIALE Then
+            If Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente Or _
+                Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico Or _
+                Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_collegato_a_impianto_termico_esistente Or Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico Then
                 Me.ChkristrRilevante.Checked = Archivi.ClGlobal.prog.boolRistrutturazione_Rilevante
             Else
-                If Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO Then
+                If Archivi.ClGlobal.prog.TipoIntervento_Legge90 = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro Then
                     ' This mirrors the save for RIQUALIFICAZIONE_INVOLUCRO: the same checkbox
                     ' shows boolSostituzione_Generatore for this type.
                     Me.ChkristrRilevante.Checked = Archivi.ClGlobal.prog.boolSostituzione_Generatore
@@ -454,17 +454,17 @@ Public Class ctrOpzioniVerifiche_Relazione
                 Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NUOVA_COSTRUZIONE
                     Archivi.ClGlobal.prog.boolRistrutturazione_Rilevante = Me.ChkristrRilevante.Checked
 
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_SOPRaeELO_SOTTO_TERRA,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_E_INSTALLA_IMPIANTO,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.RESTAURO_E_RISAN_CONSERVATIVO,
-                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_EDILIZIA_PARZIALE
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_collegato_a_impianto_termico_esistente,
+                    Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico
                     Archivi.ClGlobal.prog.boolRistrutturazione_Rilevante = Me.ChkristrRilevante.Checked
 
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Primo_Livello, Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Secondo_Livello
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello, Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                     Archivi.ClGlobal.prog.boolRistrutturazione_Rilevante = Me.ChkristrRilevante.Checked
                     Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto = Me.ChkCoinvolgeImpianto.Checked
                     Archivi.ClGlobal.prog.boolSostituzione_Generatore = Me.ChkSoloGeneratore.Checked
-                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO
+                Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                     ' For RIQUALIFICAZIONE_INVOLUCRO, ChkristrRilevante is relabelled as generator
                     ' replacement and is stored in boolSostituzione_Generatore, not
                     ' boolRistrutturazione_Rilevante. MostraRelazione reads it back the same way,
@@ -512,18 +512,18 @@ Public Class ctrOpzioniVerifiche_Relazione
         Me.ChkristrRilevante.Visible = False
         ' The whole-plant box applies only to second-level renovation and envelope
         ' requalification.
-        Me.ChkCoinvolgeImpianto.Visible = intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Secondo_Livello Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO
-        Me.ChkSoloGeneratore.Visible = intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Secondo_Livello
+        Me.ChkCoinvolgeImpianto.Visible = intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
+        Me.ChkSoloGeneratore.Visible = intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
 
-        If Not Archivi.ClGlobal.prog Is Nothing AndAlso (intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Primo_Livello Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Secondo_Livello) Then
+        If Not Archivi.ClGlobal.prog Is Nothing AndAlso (intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello) Then
 
             Me.ChkristrRilevante.Text = My.Resources.Ristrutturazione_rilevante_D_L
             Me.ChkristrRilevante.Visible = True
             Tooltip.GetSuperTooltip(Me.ChkristrRilevante).BodyText = "Se selezionato attiva le verifiche sulle fonti energetiche rinnovabili"
             PictureBoxristrRilevante.SetMsgTip(TERMOLOG.Strumenti.Programma.File_Tooltip, "000002_ChkristrRilevante", TERMOLOG.Strumenti.Programma.Folder_ImmaginiHelp)
         Else
-            If intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_SOPRaeELO_SOTTO_TERRA Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_E_INSTALLA_IMPIANTO Or
-                intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RESTAURO_E_RISAN_CONSERVATIVO Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_EDILIZIA_PARZIALE Then
+            If intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico Or
+                intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_collegato_a_impianto_termico_esistente Or intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico Then
 
 
                 Me.ChkristrRilevante.Text = My.Resources.Ristrutturazione_rilevante_D_L
@@ -532,7 +532,7 @@ Public Class ctrOpzioniVerifiche_Relazione
                 PictureBoxristrRilevante.SetMsgTip(TERMOLOG.Strumenti.Programma.File_Tooltip, "000002_ChkristrRilevante", TERMOLOG.Strumenti.Programma.Folder_ImmaginiHelp)
 
             Else
-                If Not Archivi.ClGlobal.prog Is Nothing AndAlso (intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO) Then
+                If Not Archivi.ClGlobal.prog Is Nothing AndAlso (intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro) Then
                     Me.ChkristrRilevante.Text = My.Resources.Comprende_la_sostituzione_del_
                     ' With SoloBonusFiscali the generator box stays hidden for this type.
                     Me.ChkristrRilevante.Visible = Not Archivi.ClGlobal.prog.SoloBonusFiscali
@@ -561,7 +561,7 @@ Public Class ctrOpzioniVerifiche_Relazione
 
         ' This applies the same exclusion as the CheckedChanged handler when the type changes with
         ' the boxes already set.
-        If intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO Then
+        If intervento = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro Then
             If Me.ChkCoinvolgeImpianto.Checked Then Me.ChkristrRilevante.Checked = False
         Else
             If Me.ChkCoinvolgeImpianto.Checked Then Me.ChkSoloGeneratore.Checked = False
@@ -600,24 +600,24 @@ Public Class ctrOpzioniVerifiche_Relazione
                     Me.picIntervento.Image = Archivi.My.Resources.demolizione_ricostruzione
                 End If
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_SOPRaeELO_SOTTO_TERRA
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente
                 Me.picIntervento.Image = Archivi.My.Resources.ampliamento
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.AMPLIAMENTO_E_INSTALLA_IMPIANTO
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico
                 Me.picIntervento.Image = Archivi.My.Resources.ampliamento_impianto
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RESTAURO_E_RISAN_CONSERVATIVO, Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_EDILIZIA_PARZIALE
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_collegato_a_impianto_termico_esistente, Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Recupero_di_un_edificio_esistente_dotato_di_nuovo_impianto_termico
                 Me.picIntervento.Image = Archivi.My.Resources.recupero_edilizio
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Primo_Livello
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
                 Me.picIntervento.Image = Archivi.My.Resources.primo_livello
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Secondo_Livello
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                 Me.picIntervento.Image = Archivi.My.Resources.secondo_livello
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                 Me.picIntervento.Image = Archivi.My.Resources.riqualificazione_involucro
 
-            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_DESTINAZIONE_D_USO
+            Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                 Me.picIntervento.Image = Archivi.My.Resources.ristrutturazione_impianto
 
             Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE
@@ -751,7 +751,7 @@ Public Class ctrOpzioniVerifiche_Relazione
                         ' VB Select Case does not fall through, so a new construction gets no
                         ' note. Only a first-level renovation gets the "all structures" note.
                         Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NUOVA_COSTRUZIONE
-                        Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_Importante_Primo_Livello
+                        Case Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
                             note = "Riferito a tutte le strutture dell’edificio"
 
 
@@ -963,7 +963,7 @@ Public Class ctrOpzioniVerifiche_Relazione
         ' The pairs that exclude each other depend on the type. For RIQUALIFICAZIONE_INVOLUCRO
         ' they are generator replacement and whole plant; otherwise they are whole plant and
         ' generator only.
-        If Archivi.clDati.INTERVENTI_LEGGE90_Da_String_a_Enum(Me.cmbIntervento.Text) = Archivi.clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_INVOLUCRO Then
+        If Archivi.clDati.INTERVENTI_LEGGE90_Da_String_a_Enum(Me.cmbIntervento.Text) = Archivi.clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro Then
             If sender Is ChkCoinvolgeImpianto Then
                 ' Unchecking the other box raises this handler again. That pass unchecks nothing
                 ' more, but it still calls Cambiato_Intervento, so the refresh runs twice.

@@ -340,9 +340,9 @@ Public Class ctrOpzioniVerifiche_Strutture
 
             For Each sost As Certificazione.Sostituzione In ScenarioCollettivo.Sostituzioni
                 Select Case sost.Tipo
-                    Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.STRUTTURA_singola
+                    Case Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                         Select Case sost.TipoStruttura
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Finestra_Porta
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
                                 ' A positive IdDopo is a record id. Zero loads nothing.
                                 If (sost.IdDopo > 0) Then
@@ -351,7 +351,7 @@ Public Class ctrOpzioniVerifiche_Strutture
                                     elencoSerr.Add(s)
                                 End If
 
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Pavimento
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO
                                 If (sost.IdDopo > 0) Then
                                     Dim s As Pavimento = New Pavimento(prog, ClGlobal.folderTemp)
                                     s.RetrieveFromId(sost.IdDopo, conn)
@@ -360,7 +360,7 @@ Public Class ctrOpzioniVerifiche_Strutture
 
                             ' Thermal-bridge replacements load nothing here. All bridges are read
                             ' from the database after the loop.
-                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.PonteTermico
+                            Case Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PONTE
 
                             Case Else
                                 If (sost.IdDopo > 0) Then
@@ -378,7 +378,7 @@ Public Class ctrOpzioniVerifiche_Strutture
                                 End If
                         End Select
 
-                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.OPACA_solaioContouro
+                    Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                         If (sost.IdDopo > 0) Then
                             Dim s As Opaca = New Opaca(prog, ClGlobal.folderTemp)
                             s.RetrieveFromId(Me.NomeDB, sost.IdDopo, False, conn)
@@ -397,14 +397,14 @@ Public Class ctrOpzioniVerifiche_Strutture
             ' One connection serves every read in the loop and is closed once after it.
             clHelperDBSqlCE.ChiudiDB(conn)
             conn = Nothing
-            elencoPonti.RetrieveFromDB(Me.NomeDB, clCollezionePontiTermici.E_ORDINA_PONTI.IdLinkStruttura, "", False, False, False)
+            elencoPonti.RetrieveFromDB(Me.NomeDB, clCollezionePontiTermici.E_ORDINA_PONTI.id_asc, "", False, False, False)
 
         Else
             elencoOpache.RetrieveFromDB(Me.NomeDB, prog, False, True)
-            elencoSerr.RetrieveFromDB(Me.NomeDB, prog, clCollezioneFinestre.E_ORDINA.IDLink_Struttura, "", False, False)
-            elencoPonti.RetrieveFromDB(Me.NomeDB, clCollezionePontiTermici.E_ORDINA_PONTI.IdLinkStruttura, "", False, False, False)
-            elencoPav.RetrieveFromDB(Me.NomeDB, prog, clCollezionePavimenti.E_ORDINA_PAVI.Percorso, "")
-            elencoPrecal.RetrieveFromDB(Me.NomeDB, prog, ClGlobal.folderTemp, clCollezionePrecalcolate.E_ORDINA_PRECAL.IDLink_Struttura, "", False, False)
+            elencoSerr.RetrieveFromDB(Me.NomeDB, prog, clCollezioneFinestre.E_ORDINA.id_asc, "", False, False)
+            elencoPonti.RetrieveFromDB(Me.NomeDB, clCollezionePontiTermici.E_ORDINA_PONTI.id_asc, "", False, False, False)
+            elencoPav.RetrieveFromDB(Me.NomeDB, prog, clCollezionePavimenti.E_ORDINA_PAVI.id_asc, "")
+            elencoPrecal.RetrieveFromDB(Me.NomeDB, prog, ClGlobal.folderTemp, clCollezionePrecalcolate.E_ORDINA_PRECAL.id_asc, "", False, False)
         End If
     End Sub
     Private Sub MostraStrutture()
@@ -554,7 +554,7 @@ Public Class ctrOpzioniVerifiche_Strutture
         For Each opa As Opaca In elencoOpache
             ' Central-plant opaque elements are never listed, so their options are not rewritten
             ' on save.
-            If (opa.TipoOpaca = Opaca.E_TIPO.O_CT) Then Continue For
+            If (opa.TipoOpaca = Opaca.E_TIPO.CONTROTERRA) Then Continue For
 
             nodoStruttura_Relazione = AddNodo_Opaca(opa.id, opa.Nome, opa.DisperdeVerso)
 
@@ -570,21 +570,21 @@ Public Class ctrOpzioniVerifiche_Strutture
 
             _Path = opa.Percorso
             Select Case opa.TipoOpaca
-                Case Opaca.E_TIPO.O_PARETE
+                Case Opaca.E_TIPO.PARETE
                     Percorso2(Albero.Nodes(dizionario(chiavePARETE)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_COPERTURA
+                Case Opaca.E_TIPO.COPERTURA
                     Percorso2(Albero.Nodes(dizionario(chiaveCOPERTURA)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_PAVIMENTO
+                Case Opaca.E_TIPO.PAVIMENTO
                     Percorso2(Albero.Nodes(dizionario(chiavePAVIMENTO)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_SOFFITTO
+                Case Opaca.E_TIPO.SOFFITTO
                     Percorso2(Albero.Nodes(dizionario(chiaveSOFFITTO)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_PORTA
+                Case Opaca.E_TIPO.PORTA
                     Percorso2(Albero.Nodes(dizionario(chiavePORTA)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_CASSONETTO
+                Case Opaca.E_TIPO.CASSONETTO
                     Percorso2(Albero.Nodes(dizionario(chiaveCASSONETTO)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_VETRO_INTERCAPEDINE
+                Case Opaca.E_TIPO.VETRO
                     Percorso2(Albero.Nodes(dizionario(chiaveVETRO)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Opaca.E_TIPO.O_CT
+                Case Opaca.E_TIPO.CONTROTERRA
 
             End Select
 
@@ -658,15 +658,15 @@ Public Class ctrOpzioniVerifiche_Strutture
             ' A precalculated type not listed here builds a node that is never attached. That
             ' structure is then neither shown nor saved from this panel.
             Select Case s.Tipo
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Parete_PilastroInterno
+                Case Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                     Percorso2(Albero.Nodes(dizionario(chiavePARETE)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Copertura_TravePonte
+                Case Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                     Percorso2(Albero.Nodes(dizionario(chiaveCOPERTURA)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Pavimento_Contoterra
+                Case Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                     Percorso2(Albero.Nodes(dizionario(chiavePAVIMENTO)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Soffitto_Confinante
+                Case Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                     Percorso2(Albero.Nodes(dizionario(chiaveSOFFITTO)), _Path).Nodes.Add(nodoStruttura_Relazione)
-                Case Precalcolata.E_TIPO_PRECALCOLATA.Porta_Finestra
+                Case Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                     Percorso2(Albero.Nodes(dizionario(chiavePORTA)), _Path).Nodes.Add(nodoStruttura_Relazione)
                 Case Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
                     Percorso2(Albero.Nodes(dizionario(chiaveCASSONETTO)), _Path).Nodes.Add(nodoStruttura_Relazione)
@@ -984,14 +984,14 @@ Public Class ctrOpzioniVerifiche_Strutture
 
         Select Case prog.TipoIntervento_Legge90
 
-            Case clProgetto.E_INTERVENTI_LEGGE90.Impianto, clProgetto.E_INTERVENTI_LEGGE90.Regione_Valle_d_Aosta
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto, clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi
                 ColumnHeaderVer_U.Tooltip = "Seleziona per eseguire la verifica di trasmittanza termica" & vbCrLf & vbCrLf & "Per i ponti termici consente di includere/escludere dalla verifica il ponte associato a parti private in condomini"
             Case Else
                 ColumnHeaderVer_U.Tooltip = "Metti la spunta nella colona U per includere gli elementi nella verifica di trasmittanza." & vbCrLf & vbCrLf & "I divisori selezionati verranno inclusi nella verifica sulle partizioni interne" & vbCrLf & "Le strutture disperdenti verranno incluse nella verifica di trasmittanza media." & vbCrLf & vbCrLf & "Se la verifica di trasmittanza media non è prevista nella tua regione, la spunta non avrà alcuna influenza"
         End Select
 
         Select Case prog.TipoIntervento_Legge90
-            Case clProgetto.E_INTERVENTI_LEGGE90.Impianto
+            Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                 ColumnHeaderVer_Ht.Tooltip = "Seleziona per eseguire la verifica dello scambio termico medio globale" & vbCrLf & vbCrLf & "Per i ponti termici consente di includere/escludere dalla verifica il ponte associato a parti private in condomini"
             Case Else
                 ColumnHeaderVer_Ht.Tooltip = "Tutte le strutture dell’edificio sono sottoposte a verifica" & vbCrLf & vbCrLf & "indipendentemente dalla scelta effettuata"
@@ -1011,7 +1011,7 @@ Public Class ctrOpzioniVerifiche_Strutture
         ' replaces windows or shading.
         If (prog.SoloCERTIFICAZIONE) Then
             ColumnHeaderVer_Sfasa.Visible = False
-            ColumnHeaderGgls.Visible = (ScenarioCollettivo.HaSostituzioneDiSerramenti() OrElse ScenarioCollettivo.HaSostituzioneDi(Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHERMATURA))
+            ColumnHeaderGgls.Visible = (ScenarioCollettivo.HaSostituzioneDiSerramenti() OrElse ScenarioCollettivo.HaSostituzioneDi(Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE))
 
         Else
             Select Case prog.TipoIntervento_Legge90
@@ -1020,26 +1020,26 @@ Public Class ctrOpzioniVerifiche_Strutture
                     ColumnHeaderIsolamento.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderGgls.Visible = prog.IsEmiliaRomagna
 
-                Case clProgetto.E_INTERVENTI_LEGGE90.Parziale_INVOLUCROals, clProgetto.E_INTERVENTI_LEGGE90.Parziale_INVOLUCROals_fuoribando
+                Case clProgetto.E_INTERVENTI_LEGGE90.INVOLUCRO_OPACO, clProgetto.E_INTERVENTI_LEGGE90.INVOLUCRO_OPACO
                     ColumnHeaderU.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderIsolamento.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderVer_Sfasa.Visible = False
 
                     ColumnHeaderGgls.Visible = prog.IsEmiliaRomagna
-                Case clProgetto.E_INTERVENTI_LEGGE90.Parziale_INVOLUCRO, clProgetto.E_INTERVENTI_LEGGE90.Parziale_INVOLUCRO_fuoribando
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro, clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_intervento_che_interessa_l_involucro
                     ColumnHeaderU.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderIsolamento.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderGgls.Visible = prog.IsEmiliaRomagna
 
-                Case clProgetto.E_INTERVENTI_LEGGE90.Parziale_Demolizione_Ricostruzione
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                     ColumnHeaderU.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderIsolamento.Visible = prog.SuperBonusProgettista OrElse prog.IsEmiliaRomagna
                     ColumnHeaderGgls.Visible = prog.IsEmiliaRomagna
 
-                Case clProgetto.E_INTERVENTI_LEGGE90.Impianto
+                Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                     ColumnHeaderVer_Sfasa.Visible = False
 
-                Case clProgetto.E_INTERVENTI_LEGGE90.Regione_Valle_d_Aosta
+                Case clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi
                     ColumnHeaderVer_Sfasa.Visible = False
                     ColumnHeaderVer_Ht.Visible = False
 
@@ -1184,7 +1184,7 @@ Public Class ctrOpzioniVerifiche_Strutture
         End If
 
         ' Plant-only interventions need at least one H'T check.
-        If (TipoIntervento = clProgetto.E_INTERVENTI_LEGGE90.Impianto) Then
+        If (TipoIntervento = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto) Then
             If (Not ControllaStrutture(False, True)) Then
                 MsgBox("Devi mettere la spunta nella colonna H'T per almeno una struttura opaca o un serramento altrimenti l'intervento non può essere calcolato e verificato.", MsgBoxStyle.Exclamation, "Attenzione")
                 Return False
@@ -1192,7 +1192,7 @@ Public Class ctrOpzioniVerifiche_Strutture
         End If
 
         ' Valle d'Aosta interventions need at least one U check.
-        If (TipoIntervento = clProgetto.E_INTERVENTI_LEGGE90.Regione_Valle_d_Aosta) Then
+        If (TipoIntervento = clProgetto.E_INTERVENTI_LEGGE90.AltriInterventi) Then
             If (Not ControllaStrutture(True, False)) Then
                 MsgBox("Devi mettere la spunta nella colonna U per almeno una struttura opaca o un serramento altrimenti l'intervento non può essere calcolato e verificato.", MsgBoxStyle.Exclamation, "Attenzione")
                 Return False
