@@ -345,7 +345,7 @@ Namespace Elementi
         Private Sub SettaUM_2013(Certificazione As clCertificazione_OUTPUT)
             ' The Ep unit of measure depends on the classification of the results passed in, so it
             ' must be set after those results are built.
-            _UM_ = ClGlobal.prog.get_UM_Ep(ClGlobal.E_COSA_CALCOLO.PDC_INV, Certificazione.Classificazione)
+            _UM_ = ClGlobal.prog.UM_Ep(ClGlobal.E_COSA_CALCOLO.PDC_INV, Certificazione.Classificazione)
         End Sub
     End Class
 End Namespace
