@@ -153,7 +153,7 @@ Partial Public Class ctrApeHtml
             ' Zones are numbered from 1 while the loop counts from 0.
             Dim idZona As Integer = i + 1
             Dim listaTemp As New List(Of clDispersione_11300)
-            listaTemp = disps.Where(Function(x) x.ID_ZONE(Nothing) = idZona).ToList()
+            listaTemp = disps.Where(Function(x) x.IDZona = idZona).ToList()
 
             For k As Integer = 0 To listaTemp.Count - 1
                 ' Every dispersion of the zone with zero AreaNetta is reported by name, one
