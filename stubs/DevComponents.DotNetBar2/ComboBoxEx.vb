@@ -66,7 +66,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             If _inCambio Then Return
-            If _indicePrecedente >= 0 AndAlso _indicePrecedente < Items.Count AndAlso _indicePrecedente <> SelectedIndex Then
+            If SelectionChangingEvent IsNot Nothing AndAlso _indicePrecedente >= 0 AndAlso _indicePrecedente < Items.Count AndAlso _indicePrecedente <> SelectedIndex Then
                 Dim nuovo As Integer = SelectedIndex
                 Dim c As New AdvTree.AdvTreeNodeCancelEventArgs(Nothing)
                 _inCambio = True
