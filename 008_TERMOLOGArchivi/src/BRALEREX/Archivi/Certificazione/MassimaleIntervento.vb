@@ -33,6 +33,8 @@ Public Class MassimaleIntervento
         SUPER_EDIFICIO = 15
         SDF_EDIFICIO = 16
         SDF_UI = 17
+        ' named by 021's Ecobonus code list (frmTermolog: IM04, mechanical ventilation)
+        Ventilazione = 18
     End Enum
 
     ''' <summary>
