@@ -104,11 +104,11 @@ Partial Public Class EstesoV5
                     opaca.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(Me.foldertemp), disp.IDStruttura, False, Nothing)
                     ' Opaque types not listed here leave tipo at its default value.
                     Select Case opaca.TipoOpaca
-                        Case Archivi.Elementi.Opaca.E_TIPO.Orizzontale, Archivi.Elementi.Opaca.E_TIPO.PARETE_NON_ORIZZONTALE
+                        Case Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO, Archivi.Elementi.Opaca.E_TIPO.PARETE_NON_ORIZZONTALE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
                         Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_INTERNE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
-                        Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_CON_INTERCAPEDINE, Archivi.Elementi.Opaca.E_TIPO.COPERTURA_INCLINATA
+                        Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_CON_INTERCAPEDINE, Archivi.Elementi.Opaca.E_TIPO.SOFFITTO
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2
                         Case Archivi.Elementi.Opaca.E_TIPO.C_VETRATE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 3

@@ -58,7 +58,7 @@ Partial Public Class clStampaAsseverazione
         If detrazioni Is Nothing Then
             ' Superbonus scenarios read the deduction data saved under the scenario GUID. Every
             ' other type of intervention reads the entry saved under an empty key.
-            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 Then
+            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize(pScenarioSelezionatoDallUtente.GUID)
             Else
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("")

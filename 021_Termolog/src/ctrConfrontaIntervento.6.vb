@@ -29,7 +29,7 @@ Partial Public Class ctrConfrontaIntervento
         cmbTipoIntervento.SelectedIndex = -1
 
         Select Case pSostituzione.Tipo
-            Case Sostituzione.E_TIPO_SOSTITUZIONES.NESSUNO, Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
+            Case Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA_ZNR
                 Me.initCmbTipoStrutture()
                 cmbTipo.SelectedIndex = 0 ' chiamo la CmbTipo_Indexchanged
 

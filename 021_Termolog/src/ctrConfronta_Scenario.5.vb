@@ -276,8 +276,8 @@ Partial Public Class ctrConfronta_Scenario
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE : LVi.Group = ListView1.Groups("S") : LVi.ImageIndex = 1
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE : LVi.Group = ListView1.Groups("R") : LVi.ImageIndex = 2
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI : LVi.Group = ListView1.Groups("E") : LVi.ImageIndex = 6
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE : LVi.Group = ListView1.Groups("P") : LVi.ImageIndex = 3
-                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE : LVi.Group = ListView1.Groups("V") : LVi.ImageIndex = 5
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO : LVi.Group = ListView1.Groups("P") : LVi.ImageIndex = 3
+                Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA : LVi.Group = ListView1.Groups("V") : LVi.ImageIndex = 5
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING : LVi.Group = ListView1.Groups("L") : LVi.ImageIndex = 7
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SCHEDULING : LVi.Group = ListView1.Groups("D") : LVi.ImageIndex = 13
                 Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE : LVi.Group = ListView1.Groups("C") : LVi.ImageIndex = 11

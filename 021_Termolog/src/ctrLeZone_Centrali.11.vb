@@ -87,10 +87,10 @@ Partial Public Class ctrLeZone_Centrali
                     Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                         CodCentraleTermica = "W"
                         Descrizione_C_Termica = My.Resources.produzione_ACS
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_Raffrescamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                         CodCentraleTermica = "HC"
                         Descrizione_C_Termica = "Riscaldamento e raffrescamento"
-                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento
+                    Case TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                         CodCentraleTermica = "HCW"
                         Descrizione_C_Termica = "Riscaldamento, raffrescamento e produzione di ACS"
                 End Select
@@ -137,8 +137,8 @@ Partial Public Class ctrLeZone_Centrali
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
                                     If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H OrElse
-                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_Raffrescamento OrElse
-                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
+                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC OrElse
+                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
                                             Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, True)
@@ -161,7 +161,7 @@ Partial Public Class ctrLeZone_Centrali
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
                                     If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW OrElse
-                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
+                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
                                             Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, True)
@@ -204,7 +204,7 @@ Partial Public Class ctrLeZone_Centrali
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
                                     If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW OrElse
-                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
+                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
                                             Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, True)
@@ -247,8 +247,8 @@ Partial Public Class ctrLeZone_Centrali
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
                                     If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H OrElse
-                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_Raffrescamento OrElse
-                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
+                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC OrElse
+                                         .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
                                             Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, True)
@@ -268,7 +268,7 @@ Partial Public Class ctrLeZone_Centrali
                             If IsNothing(.generatori_XML) = False Then
                                 For ct = 0 To .generatori_XML.Count - 1
                                     If .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW OrElse
-                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_ACS_Raffrescamento Then
+                                        .generatori_XML(ct).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW Then
                                         CorrispondenzaGenerPDC = True
                                         If cat_generatore = 0 Then
                                             Nuovo_Generatore(True, False, nuovoGeneratore, cat_generatore, True)

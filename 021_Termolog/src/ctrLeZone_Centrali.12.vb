@@ -225,7 +225,7 @@ Partial Public Class ctrLeZone_Centrali
         ' The Tag of the centrale node is its index in pEdificio.CentraliTermiche. RISCALDAMENTO
         ' and RAFFRESCAMENTO lead to the same call, and any other Servizio value adds nothing.
         Select Case pEdificio.CentraliTermiche(CType(myNodoCentrale.Tag, Integer)).Servizio
-            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.TUTTE
+            Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HCW
                 Nuovo_Generatore(False, True)
             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                 Nuovo_Generatore(True)

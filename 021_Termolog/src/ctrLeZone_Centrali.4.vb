@@ -189,9 +189,9 @@ Partial Public Class ctrLeZone_Centrali
                     If lGen.Serve_W Then sistemaImp &= "+" & pEdificio.SistemiImpiantistici_W.Find(lGen.GUID_SI_W).Codice
                     nodo.Image = Archivi.My.Resources.Resources.riscaldamento_generazione16
                     Select Case pEdificio.SistemiImpiantistici_H.Find(lGen.GUID_SI_H).Tipologia
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_IDRONICO : curImage = Archivi.My.Resources.Resources.idronico_caldo2_16
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_AERAULICO : curImage = Archivi.My.Resources.Resources.aeraulico_caldo2_16
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_DIRETTO : curImage = Archivi.My.Resources.Resources.diretto_caldo2_16
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : curImage = Archivi.My.Resources.Resources.idronico_caldo2_16
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : curImage = Archivi.My.Resources.Resources.aeraulico_caldo2_16
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : curImage = Archivi.My.Resources.Resources.diretto_caldo2_16
 
                     End Select
 
@@ -199,9 +199,9 @@ Partial Public Class ctrLeZone_Centrali
                     sistemaImp = pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Codice
                     nodo.Image = Archivi.My.Resources.Resources.raffrescamento_generazione16
                     Select Case pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Tipologia
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_IDRONICO : curImage = Archivi.My.Resources.Resources.idronico_caldo2_16
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_AERAULICO : curImage = Archivi.My.Resources.Resources.aeraulico_caldo2_16
-                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_DIRETTO : curImage = Archivi.My.Resources.Resources.diretto_caldo2_16
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : curImage = Archivi.My.Resources.Resources.idronico_caldo2_16
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : curImage = Archivi.My.Resources.Resources.aeraulico_caldo2_16
+                        Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : curImage = Archivi.My.Resources.Resources.diretto_caldo2_16
 
                     End Select
 
@@ -227,9 +227,9 @@ Partial Public Class ctrLeZone_Centrali
                         sistemaImp = pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Codice & " (" & pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Tipologia.ToString
                         nodo.Image = Archivi.My.Resources.Resources.raffrescamento_generazione16
                         Select Case pEdificio.SistemiImpiantistici_C.Find(lGen.GUID_SI_C).Tipologia
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_IDRONICO : curImage = Archivi.My.Resources.Resources.idronico_freddo_16
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_AERAULICO : curImage = Archivi.My.Resources.Resources.aeraulico_freddo_16
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_DIRETTO : curImage = Archivi.My.Resources.Resources.diretto_freddo_16
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : curImage = Archivi.My.Resources.Resources.idronico_freddo_16
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : curImage = Archivi.My.Resources.Resources.aeraulico_freddo_16
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : curImage = Archivi.My.Resources.Resources.diretto_freddo_16
 
                         End Select
                     Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
@@ -237,9 +237,9 @@ Partial Public Class ctrLeZone_Centrali
                         nodo.Image = Archivi.My.Resources.Resources.riscaldamento_generazione16
 
                         Select Case pEdificio.SistemiImpiantistici_H.Find(lGen.GUID_SI_H).Tipologia
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_IDRONICO : curImage = Archivi.My.Resources.Resources.idronico_caldo_16
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_AERAULICO : curImage = Archivi.My.Resources.Resources.aeraulico_caldo_16
-                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.SISTEMA_DIRETTO : curImage = Archivi.My.Resources.Resources.diretto_caldo_16
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico : curImage = Archivi.My.Resources.Resources.idronico_caldo_16
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico : curImage = Archivi.My.Resources.Resources.aeraulico_caldo_16
+                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto : curImage = Archivi.My.Resources.Resources.diretto_caldo_16
 
                         End Select
                     Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
@@ -603,10 +603,10 @@ Partial Public Class ctrLeZone_Centrali
             sistemaImp = ""
             psi = Nothing
             Select Case pEdificio.UTA(m).Servizio
-                Case Archivi.cl_UTA.E_SERVIZIO_UTA.FREDDO : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(pEdificio.UTA(m).GUID_SI_C)
+                Case Archivi.cl_UTA.E_SERVIZIO_UTA.C : servCorrente = "Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(pEdificio.UTA(m).GUID_SI_C)
                 Case Archivi.cl_UTA.E_SERVIZIO_UTA.H : servCorrente = "Risc" : psi = pEdificio.SistemiImpiantistici_H.Find(pEdificio.UTA(m).GUID_SI_H)
                 ' Heating-and-cooling units take their system code from the cooling systems.
-                Case Archivi.cl_UTA.E_SERVIZIO_UTA.RISC_E_RAFFRESCAMENTO : servCorrente = "Risc+Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(pEdificio.UTA(m).GUID_SI_C)
+                Case Archivi.cl_UTA.E_SERVIZIO_UTA.HC : servCorrente = "Risc+Raff" : psi = pEdificio.SistemiImpiantistici_C.Find(pEdificio.UTA(m).GUID_SI_C)
             End Select
             ' Without a matching system the cell keeps only the service word, with a warning icon
             ' and tooltip.

@@ -399,7 +399,7 @@ Partial Public Class frmConfronta_Scenario
                 Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                     Elemento.Group = ListView1.Groups("S")
                     Elemento.ImageIndex = 1
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                     Elemento.Group = ListView1.Groups("R")
                     Elemento.ImageIndex = 2
                 Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_SERRESOLARI
@@ -425,10 +425,10 @@ Partial Public Class frmConfronta_Scenario
                 Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                     Elemento.Group = ListView1.Groups("PS")
                     Elemento.ImageIndex = 10
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                     Elemento.Group = ListView1.Groups("SM")
                     Elemento.ImageIndex = 9
-                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
+                Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CHIUSURE
                     Elemento.Group = ListView1.Groups("CO")
                     Elemento.ImageIndex = 21
                 Case Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE

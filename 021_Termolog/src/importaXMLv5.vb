@@ -1377,12 +1377,12 @@ Partial Public Class importaXMLv5
                     ' The solar service comes from the centrale: heating only, DHW only, or both
                     ' otherwise. It does not use the solar flags that set the storage service.
                     If centraleTermica.Serve_SoloH Then
-                        clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.Riscaldamento
+                        clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.H
                     Else
                         If centraleTermica.Serve_SoloW Then
-                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.ACS
+                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.W
                         Else
-                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.entrambi
+                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.HW
                         End If
 
                     End If

@@ -128,9 +128,9 @@ Public Class clCASACLIMA_PRO_DatiOggetto
 			Case clProgetto.E_INTERVENTI_LEGGE90.nuova_costruzione
 				SettaCella(E_COL_DATI.Valore, E_RIGA_DATI.TipoIntervento, 1)
 				SettaCella(E_COL_DATI.Valore_2, E_RIGA_DATI.TipoIntervento, E_INTERVENTO.Nuovo)
-			Case clProgetto.E_INTERVENTI_LEGGE90.ampliamento
+			Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ampliamento_di_un_edificio_esistente_collegato_a_impianto_termico_esistente
 				SettaCella(E_COL_DATI.Valore_2, E_RIGA_DATI.TipoIntervento, E_INTERVENTO.Ampliamento)   'ampliamento
-			Case clProgetto.E_INTERVENTI_LEGGE90.ristrutturazione_completa ' ristrutturazione secondo legge90->prevede anche nuova costruzione.che caso è?
+			Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello ' ristrutturazione secondo legge90->prevede anche nuova costruzione.che caso è?
 				SettaCella(E_COL_DATI.Valore, E_RIGA_DATI.TipoIntervento, 1)
 				SettaCella(E_COL_DATI.Valore_2, E_RIGA_DATI.TipoIntervento, E_INTERVENTO.Ristrutturazione_Piu25)
 			Case clProgetto.E_INTERVENTI_LEGGE90.incendio
@@ -333,7 +333,7 @@ Public Class clCASACLIMA_PRO_Dispersioni
 						If Not DaCalcolare.Contains(d.IDStruttura) Then   '' si potrebbe usare la modalit+ per vetri=riferimento  per le altre no
 							Dim strutt As Opaca = Me.Opaca(d.IDStruttura)
 							Select Case strutt.TipoOpaca
-								Case Archivi.Elementi.Opaca.E_TIPO.Solaio_controterra, Archivi.Elementi.Opaca.E_TIPO.Pavimento_controterra, Archivi.Elementi.Opaca.E_TIPO.Solaio_interpiano, Archivi.Elementi.Opaca.E_TIPO.Solaio_legno
+								Case Archivi.Elementi.Opaca.E_TIPO.Solaio_controterra, Archivi.Elementi.Opaca.E_TIPO.Pavimento_controterra, Archivi.Elementi.Opaca.E_TIPO.CASSONETTO, Archivi.Elementi.Opaca.E_TIPO.Solaio_legno
 									'Passa oltre   I solai non vengono trattati
 								Case Else
 									DaCalcolare.Add(d.IDStruttura)
@@ -364,7 +364,7 @@ Public Class clCASACLIMA_PRO_Dispersioni
 									End If
 								Case clGlobal.E_VERSO.Terreno
 									ListaTerreno.Add(d)
-								Case clGlobal.E_VERSO.ZonaNR, clGlobal.E_VERSO.SerraSolare
+								Case clGlobal.E_VERSO.ZonaNR, clGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
 									ListaZNR.Add(d)
 							End Select
 						End If

@@ -116,7 +116,7 @@ Namespace CASACLIMA_PRO
 
                     Select Case dispersione.tipoStrutt
                         ' Only dispersions of type Struttura are considered.
-                        Case clProprietaProgetto.E_TIPO_STRUTTURA.Struttura
+                        Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                             If Not listaID.Contains(dispersione.IDStruttura) Then
 

@@ -78,7 +78,7 @@ Public Class clCASACLIMA_PRO_Porte
 							Case Archivi.ClGlobal.E_VERSO.Nessuno
 								'Nessun elemento
 							Case Archivi.ClGlobal.E_VERSO.ALTRI_SPAZI,
-								 Archivi.ClGlobal.E_VERSO.ZNR
+								 Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
 								ListaPorteZNR.Add(Dispersione)
 						End Select
 

@@ -19,7 +19,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_CALORE
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile
                     generatore = New Archivi.clGeneratore_Gas_CombustibileFossile(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO, 2000)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
                     ' Loading has to come before the assignments. Fields this method does not set
                     ' then keep their stored values when SalvaXML writes the file. Loading after
                     ' the assignments would discard them.
@@ -43,10 +43,10 @@ Partial Public Class Attestato
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_BIOMASSA
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_Biomassa
                     generatore = New Archivi.clGeneratore_Biomassa(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -64,7 +64,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.UTA
                     Dim generatore As TERMOLOG.Archivi.clPompaDiCalore
                     generatore = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -80,7 +80,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_COGENERAZIONE
                     Dim generatore As TERMOLOG.Archivi.clCogeneratori
                     generatore = New Archivi.clCogeneratori(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -93,10 +93,10 @@ Partial Public Class Attestato
                     End If
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_TELERISCALDAMENTO
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                     Dim generatore As TERMOLOG.Archivi.clTeleriscaldamento
                     generatore = New Archivi.clTeleriscaldamento(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -112,7 +112,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_CORRENTE_ELETTRICA
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica
                     generatore = New Archivi.clGeneratore_EnergiaElettrica(Archivi.ClGlobal.folderTemp,
-                                        genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                        genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)

@@ -210,7 +210,7 @@ Partial Public Class Attestato
                             End If
 
 
-                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento AndAlso prog.AnteOperam.RISC_Presente Then
+                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H AndAlso prog.AnteOperam.RISC_Presente Then
                                 For Each rh As cl_Ramificazione_H In ZoneRiscaldate(zo).Get_Ramificazioni_H_Attive("STATODIFATTO")
                                     If rh.boolAttiva_2013 AndAlso rh.GUID_SI = CT.GUID_SI_H Then
                                         _check = True
@@ -226,7 +226,7 @@ Partial Public Class Attestato
                                 End If
                             End If
 
-                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Raffrescamento AndAlso prog.AnteOperam.RAFF_Presente Then
+                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C AndAlso prog.AnteOperam.RAFF_Presente Then
                                 ' Zones without cooling cannot select a cooling plant, even when a
                                 ' C branch carries the plant's GUID_SI.
                                 If Not ZoneRiscaldate(zo).boolRaffrescamentoPresente Then Continue For
@@ -242,7 +242,7 @@ Partial Public Class Attestato
                                 End If
                             End If
 
-                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS AndAlso prog.AnteOperam.ACS_Presente Then
+                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso prog.AnteOperam.ACS_Presente Then
                                 If ZoneRiscaldate(zo).boolACSassente Then Continue For
                                 For Each rh As cl_Ramificazione_W In ZoneRiscaldate(zo).Get_Ramificazioni_W_Attive("STATODIFATTO")
                                     If rh.boolAttiva_2013 AndAlso rh.GUID_SI = CT.GUID_SI_W Then
@@ -259,7 +259,7 @@ Partial Public Class Attestato
                             ' Combined heating and DHW plants are matched only through W branches.
                             ' A match puts them in both the winter and the DHW list. This needs
                             ' either RISC or ACS present ante operam.
-                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento_e_ACS Then
+                            If CT.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW Then
                                 If prog.AnteOperam.RISC_Presente OrElse prog.AnteOperam.ACS_Presente Then
                                     If ZoneRiscaldate(zo).boolACSassente Then Continue For
                                     For Each rh As cl_Ramificazione_W In ZoneRiscaldate(zo).Get_Ramificazioni_W_Attive("STATODIFATTO")

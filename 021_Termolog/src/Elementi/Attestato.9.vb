@@ -234,7 +234,7 @@ Partial Public Class Attestato
         Select Case tipo.categoria
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleriscaldamentoOTeleraffrescamento
                 ConvertiCategoria = 18
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 ConvertiCategoria = 2
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaAcondensazione
                 ConvertiCategoria = 3
@@ -242,7 +242,7 @@ Partial Public Class Attestato
                 ConvertiCategoria = 0
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_aria_aria
                 'impossibile che un generatore del genere si trovi nel XML prodotto da termolog
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Altro
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
                 ConvertiCategoria = 20
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompaDiCaloreGeotermica
                 ' DirectCast requires the object to really be a clPompaDiCalore. If the cast
@@ -255,14 +255,14 @@ Partial Public Class Attestato
                     Select Case genOPC.FonteEnergia
                         Case 0 To 2
                             Select Case genOPC.FluidoPompa
-                                Case clPompaDiCalore.E_FluidoPompa.Acqua
+                                Case clPompaDiCalore.E_FluidoPompa.x_acqua
                                     ConvertiCategoria = 13
                                 Case clPompaDiCalore.E_FluidoPompa.Terra
                                     ConvertiCategoria = 12
                             End Select
                         Case 3 To 7
                             Select Case genOPC.FluidoPompa
-                                Case clPompaDiCalore.E_FluidoPompa.Acqua
+                                Case clPompaDiCalore.E_FluidoPompa.x_acqua
                                     ConvertiCategoria = 15
                                 Case clPompaDiCalore.E_FluidoPompa.Terra
                                     ConvertiCategoria = 14
@@ -274,14 +274,14 @@ Partial Public Class Attestato
                     Select Case genOPC.FonteEnergia
                         Case 0 To 2
                             Select Case genOPC.FluidoPompa
-                                Case clPompaDiCalore.E_FluidoPompa.Acqua
+                                Case clPompaDiCalore.E_FluidoPompa.x_acqua
                                     ConvertiCategoria = 5
                                 Case clPompaDiCalore.E_FluidoPompa.Terra
                                     ConvertiCategoria = 4
                             End Select
                         Case 3 To 7
                             Select Case genOPC.FluidoPompa
-                                Case clPompaDiCalore.E_FluidoPompa.Acqua
+                                Case clPompaDiCalore.E_FluidoPompa.x_acqua
                                     ConvertiCategoria = 7
                                 Case clPompaDiCalore.E_FluidoPompa.Terra
                                     ConvertiCategoria = 6
@@ -304,7 +304,7 @@ Partial Public Class Attestato
         On Error Resume Next
         '''Caldaie
         Select Case gen.categoria
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomassa
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 Dim generatore = DirectCast(gen, clGeneratore_Biomassa)
                 ' The biomass code depends on the calculation method of the generator. Any other
                 ' method leaves 0.
@@ -353,7 +353,7 @@ Partial Public Class Attestato
                 ' For air-to-water heat pumps, Acqua gives 9 or 11 and Terra gives 8 or 10. A
                 ' FonteEnergia outside 0–7 leaves 0.
                 Select Case generatore.FluidoPompa
-                    Case clPompaDiCalore.E_FluidoPompa.Acqua
+                    Case clPompaDiCalore.E_FluidoPompa.x_acqua
                         Select Case generatore.FonteEnergia
                             Case 0 To 2
                                 TipoXMLAPE = 9
@@ -374,7 +374,7 @@ Partial Public Class Attestato
                 ' codes 4–7. The split follows the same fluid and source rule.
                 If generatore.boolEndotermico = True Then
                     Select Case generatore.FluidoPompa
-                        Case clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case clPompaDiCalore.E_FluidoPompa.x_acqua
                             Select Case generatore.FonteEnergia
                                 Case 0 To 2
                                     TipoXMLAPE = 13
@@ -391,7 +391,7 @@ Partial Public Class Attestato
                     End Select
                 Else
                     Select Case generatore.FluidoPompa
-                        Case clPompaDiCalore.E_FluidoPompa.Acqua
+                        Case clPompaDiCalore.E_FluidoPompa.x_acqua
                             Select Case generatore.FonteEnergia
                                 Case 0 To 2
                                     TipoXMLAPE = 5

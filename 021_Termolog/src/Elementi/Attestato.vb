@@ -99,8 +99,8 @@ Namespace Elementi
             ' and heat pumps only if no boiler is found. The flag is true when either category
             ' appears in either service.
             If risultati_2013.CentraliTermiche_H.Count > 0 AndAlso Not IsNothing(risultati_2013.CentraliTermiche_H(0).generatori_XML) Then
-                UsoPompe_HW = risultati_2013.CentraliTermiche_H(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia) OrElse _
-                risultati_2013.CentraliTermiche_W(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia)
+                UsoPompe_HW = risultati_2013.CentraliTermiche_H(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE) OrElse _
+                risultati_2013.CentraliTermiche_W(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE)
 
                 If Not UsoPompe_HW Then
                     UsoPompe_HW = risultati_2013.CentraliTermiche_H(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore) OrElse _
@@ -196,7 +196,7 @@ Namespace Elementi
             If txText Is Nothing Then
                 ZoneRiscaldate = New clCollezione_ZoneRiscaldate(Termolog.Archivi.ClGlobal.prog, folderTemp, False)
                 If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-                    ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.TUTTE, ClGlobal.edificio, "", False, False, False)
+                    ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
                 Else
                     ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_GUID_UI, ClGlobal.edificio, GUID, False, False, False)
                 End If
