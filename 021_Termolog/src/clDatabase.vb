@@ -228,7 +228,7 @@ Public Class clDatabase
                 dictnomi = New Dictionary(Of Integer, String)
                 While readerNomi.Read
                     Dim nome As String = readerNomi("nome")
-                    If ContieneCaratteriDiControllo(nome) Then
+                    If ClGlobal.ContieneCaratteriDiControllo(nome) Then
                         dictnomi.Add(readerNomi("id"), controlloStringaDaRegistrare(nome, False))
                     End If
                 End While
@@ -780,40 +780,40 @@ Public Class clDatabase
         '
         Dim daccumuli As New Dictionary(Of String, String)
         Dim nomead As String
-        For i = 0 To edificio.Accumuli.Count - 1
+        For i = 0 To ClGlobal.edificio.Accumuli.Count - 1
             ' A tank with no plant goes back to non_definito. VB string equality treats Nothing as
             ' "", so a missing GUIDCentrale also matches.
-            If edificio.Accumuli(i).GUIDCentrale = "" Then
+            If ClGlobal.edificio.Accumuli(i).GUIDCentrale = "" Then
                 'correggo
-                edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito
+                ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito
             End If
 
             ' daccumuli keeps the GUID of the first tank for each lower-case name.
-            nomead = edificio.Accumuli(i).Nome.ToLower
+            nomead = ClGlobal.edificio.Accumuli(i).Nome.ToLower
             If Not daccumuli.ContainsKey(nomead) Then
-                daccumuli.Add(nomead, edificio.Accumuli(i).GUID)
+                daccumuli.Add(nomead, ClGlobal.edificio.Accumuli(i).GUID)
             End If
             '
-            If edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF Then
+            If ClGlobal.edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF Then
                 ' Cooling tanks are capped at Teta_s 26.
-                If edificio.Accumuli(i).Teta_s > 26 Then
-                    edificio.Accumuli(i).Teta_s = 26
+                If ClGlobal.edificio.Accumuli(i).Teta_s > 26 Then
+                    ClGlobal.edificio.Accumuli(i).Teta_s = 26
                 End If
             End If
         Next
-        For i = 0 To edificio.Accumuli.Count - 1
-            nomead = edificio.Accumuli(i).Nome.ToLower
+        For i = 0 To ClGlobal.edificio.Accumuli.Count - 1
+            nomead = ClGlobal.edificio.Accumuli(i).Nome.ToLower
             If daccumuli.ContainsKey(nomead) Then
-                If daccumuli(nomead) = edificio.Accumuli(i).GUID Then Continue For
+                If daccumuli(nomead) = ClGlobal.edificio.Accumuli(i).GUID Then Continue For
                 ' Any later tank whose name matches case-insensitively gets a new name. For
                 ' example, with "Boiler" and "boiler", the second is renamed.
-                edificio.Accumuli(i).Nome = edificio.Accumuli.GetNomeNuovo("")
+                ClGlobal.edificio.Accumuli(i).Nome = ClGlobal.edificio.Accumuli.GetNomeNuovo("")
             End If
         Next
         '
         'Richiamo degli impianti centrali termiche attive CalcolaGeometrieCentraleTermica}
         '
-        Dim collCentraleTermica As cl_CollezioneCentraleTermica = edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
+        Dim collCentraleTermica As cl_CollezioneCentraleTermica = ClGlobal.edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
         '
         'associo l'accumulo alla centrale termica
         '
@@ -843,41 +843,41 @@ Public Class clDatabase
             Do
                 'se ha già un accumulo DB assegnato lo cerco nella raccolta 
                 'temporanea di accumuli cablati
-                For i = 0 To edificio.Accumuli.Count - 1
+                For i = 0 To ClGlobal.edificio.Accumuli.Count - 1
 
-                    If si.GUID_ACCUMULO = edificio.Accumuli(i).GUID Then
+                    If si.GUID_ACCUMULO = ClGlobal.edificio.Accumuli(i).GUID Then
                         ' A tank already claimed by another solar system in associchiave is passed
                         ' over. So two solar systems naming the same tank give it only to the
                         ' first, and the second gets a newly created tank.
-                        If associchiave.ContainsKey(edificio.Accumuli(i).GUID) Then Continue For
+                        If associchiave.ContainsKey(ClGlobal.edificio.Accumuli(i).GUID) Then Continue For
                         '
                         asstrovato = True
                         '
-                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.solare_termico
+                        ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.solare_termico
                         'asergmento i valori dell'impianto all'accumulo
                         If si.boolServoH And si.boolServoW Then
-                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                            edificio.Accumuli(i).GUID_SI_H = si.GUID_SI_H
-                            edificio.Accumuli(i).GUID_SI_W = si.GUID_SI_W
-                            edificio.Accumuli(i).GUID_SI_C = ""
-                            If Not associchiave.ContainsKey(edificio.Accumuli(i).GUID) Then
-                                associchiave.Add(edificio.Accumuli(i).GUID, edificio.Accumuli(i).GUID)
+                            ClGlobal.edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_H = si.GUID_SI_H
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_W = si.GUID_SI_W
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_C = ""
+                            If Not associchiave.ContainsKey(ClGlobal.edificio.Accumuli(i).GUID) Then
+                                associchiave.Add(ClGlobal.edificio.Accumuli(i).GUID, ClGlobal.edificio.Accumuli(i).GUID)
                             End If
                         ElseIf si.boolServoH And Not si.boolServoW Then
-                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
-                            edificio.Accumuli(i).GUID_SI_H = si.GUID_SI_H
-                            edificio.Accumuli(i).GUID_SI_W = ""
-                            edificio.Accumuli(i).GUID_SI_C = ""
-                            If Not associchiave.ContainsKey(edificio.Accumuli(i).GUID) Then
-                                associchiave.Add(edificio.Accumuli(i).GUID, edificio.Accumuli(i).GUID)
+                            ClGlobal.edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_H = si.GUID_SI_H
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_W = ""
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_C = ""
+                            If Not associchiave.ContainsKey(ClGlobal.edificio.Accumuli(i).GUID) Then
+                                associchiave.Add(ClGlobal.edificio.Accumuli(i).GUID, ClGlobal.edificio.Accumuli(i).GUID)
                             End If
                         ElseIf Not si.boolServoH And si.boolServoW Then
-                            edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                            edificio.Accumuli(i).GUID_SI_H = ""
-                            edificio.Accumuli(i).GUID_SI_W = si.GUID_SI_W
-                            edificio.Accumuli(i).GUID_SI_C = ""
-                            If Not associchiave.ContainsKey(edificio.Accumuli(i).GUID) Then
-                                associchiave.Add(edificio.Accumuli(i).GUID, edificio.Accumuli(i).GUID)
+                            ClGlobal.edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_H = ""
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_W = si.GUID_SI_W
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_C = ""
+                            If Not associchiave.ContainsKey(ClGlobal.edificio.Accumuli(i).GUID) Then
+                                associchiave.Add(ClGlobal.edificio.Accumuli(i).GUID, ClGlobal.edificio.Accumuli(i).GUID)
                             End If
                         End If
                         'scorto le centrali cablate e vedo quale va per
@@ -891,8 +891,8 @@ Public Class clDatabase
                             If si.boolServoW And si.boolServoH Then
                                 If collCentraleTermica(J).Serve_H And collCentraleTermica(J).Serve_W Then
                                     If collCentraleTermica(J).GUID_SI_H = si.GUID_SI_H And collCentraleTermica(J).GUID_SI_W = si.GUID_SI_W Then
-                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
-                                        edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                        ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                         dicstaccumuli_idcentrale.Add(collCentraleTermica(J).GUID, J)
                                         Exit For
                                     End If
@@ -902,8 +902,8 @@ Public Class clDatabase
                             If si.boolServoH And Not si.boolServoW Then
                                 If collCentraleTermica(J).Serve_H And Not collCentraleTermica(J).Serve_W Then
                                     If collCentraleTermica(J).GUID_SI_H = si.GUID_SI_H Then
-                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
-                                        edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                        ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                         dicstaccumuli_idcentrale.Add(collCentraleTermica(J).GUID, J)
                                         Exit For
                                     End If
@@ -913,8 +913,8 @@ Public Class clDatabase
                             If si.boolServoW And Not si.boolServoH Then
                                 If Not collCentraleTermica(J).Serve_H And collCentraleTermica(J).Serve_W Then
                                     If collCentraleTermica(J).GUID_SI_W = si.GUID_SI_W Then
-                                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
-                                        edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                        ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                         dicstaccumuli_idcentrale.Add(collCentraleTermica(J).GUID, J)
                                         Exit For
                                     End If
@@ -946,7 +946,7 @@ Public Class clDatabase
                     End If
                     ' The default tank name uses the count before the add, so with 3 tanks it is
                     ' "Accumulo 3".
-                    asso.Nome = String.Format("Accumulo {0}", edificio.Accumuli.Count.ToString())
+                    asso.Nome = String.Format("Accumulo {0}", ClGlobal.edificio.Accumuli.Count.ToString())
                     asso.Kboll = 0.8
                     asso.boolUtilizzatoDaSistemaSolareTermico_2013 = True
                     asso.VolumeAccumulo = 500
@@ -954,7 +954,7 @@ Public Class clDatabase
 
                     asso.Tipo = cl_Accumulo.E_TIPO.ACCUMULO
                     si.GUID_ACCUMULO = asso.GUID
-                    edificio.Accumuli.Add(asso)
+                    ClGlobal.edificio.Accumuli.Add(asso)
                     ricrea = True
                     msgAss.AppendLine(" - " + si.Nome)
                     no_asstrovato = True
@@ -1017,7 +1017,7 @@ Public Class clDatabase
 
 
         'accumuli da considerare
-        Dim collaccumuliDaConsiderare As cl_CollezioneAccumulo = edificio.Get_Accumuli_Attivi("STATODIFATTO")
+        Dim collaccumuliDaConsiderare As cl_CollezioneAccumulo = ClGlobal.edificio.Get_Accumuli_Attivi("STATODIFATTO")
         Dim collAccumulini As clCollezioneGeneratore_DB
 
         Dim collautilizzatiinaccumulo As New List(Of Integer)
@@ -1040,7 +1040,7 @@ Public Class clDatabase
                 'se ne ho
                 'aggiungo controllo se genaratore di relazione o fuori relazione
                 '
-                collCentraleTermica(i).Carica_INPUT_Generatori(edificio, ClGlobal.prog, ClGlobal.folderTemp, cndb)
+                collCentraleTermica(i).Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, cndb)
                 '
                 For Each gen As clGeneratoreBase_XML In collCentraleTermica(i).generatori_XML
                     'riscrive il combustibile se non riconosciuto
@@ -1190,7 +1190,7 @@ Public Class clDatabase
                     If gen.boolHoAccumulo_2013 = True Then
                         'il generatore dichiara un accumulo  ma non ne ho
                         'esco con un guid pari a ''
-                        If edificio.Accumuli.Count = 0 Then
+                        If ClGlobal.edificio.Accumuli.Count = 0 Then
                             gen.boolHoAccumulo_2013 = False
                             gen.SalvaXML(gen.GUID_XML)
                         Else
@@ -1199,7 +1199,7 @@ Public Class clDatabase
                             ' claimed by a solar system is skipped. A tank already taken by an
                             ' earlier generator disconnects this one. Otherwise the tank is
                             ' claimed here.
-                            For l = 0 To edificio.Accumuli.Count - 1
+                            For l = 0 To ClGlobal.edificio.Accumuli.Count - 1
                                 If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PRODUZIONE_ELETTRICA Then
                                     gen.boolHoAccumulo_2013 = False
                                     gen.GUID_ACCUMULO_2013 = ""
@@ -1207,14 +1207,14 @@ Public Class clDatabase
                                 ElseIf gen.GUID_ACCUMULO_2013 = "" Then
                                     gen.boolHoAccumulo_2013 = False
                                     gen.SalvaXML(gen.GUID_XML)
-                                ElseIf gen.GUID_ACCUMULO_2013 = edificio.Accumuli(l).GUID Then
-                                    If associchiave.ContainsKey(edificio.Accumuli(l).GUID) Then Continue For
+                                ElseIf gen.GUID_ACCUMULO_2013 = ClGlobal.edificio.Accumuli(l).GUID Then
+                                    If associchiave.ContainsKey(ClGlobal.edificio.Accumuli(l).GUID) Then Continue For
                                     ' collautilizzatiinaccumulo holds positions in
                                     ' edificio.Accumuli, not GUIDs, so the first generator to
                                     ' reach a tank keeps it.
                                     If collautilizzatiinaccumulo.Contains(l) Then
                                         If Programma.isLogical() Then
-                                            MsgBox("Attenzione, ho sconnesso l'accumulo: " + edificio.Accumuli(l).Nome + " dal generatore " + gen.NomeGeneratore + ": l'accumulo è già collegato ad un altro generatore", MsgBoxStyle.Critical, "Messaggio solo per ISLOGICAL")
+                                            MsgBox("Attenzione, ho sconnesso l'accumulo: " + ClGlobal.edificio.Accumuli(l).Nome + " dal generatore " + gen.NomeGeneratore + ": l'accumulo è già collegato ad un altro generatore", MsgBoxStyle.Critical, "Messaggio solo per ISLOGICAL")
                                         End If
                                         'disassocia il generator riscaldamento dall'accumulo
                                         'segnalare che abbiamo sconnesso un generatore
@@ -1222,7 +1222,7 @@ Public Class clDatabase
                                         gen.SalvaXML(gen.GUID_XML)
                                     Else
                                         collautilizzatiinaccumulo.Add(l)
-                                        edificio.Accumuli(l).Tipo = cl_Accumulo.E_TIPO.generatore
+                                        ClGlobal.edificio.Accumuli(l).Tipo = cl_Accumulo.E_TIPO.generatore
                                         'asergmento i valori dell'impianto al generazotre
                                         If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_ARIA Or gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_GEOTERMICA Then
                                             'Correzione in presenza dell'accumulo termico per i calcolo della relazione tecnica
@@ -1240,25 +1240,25 @@ Public Class clDatabase
                                         ' generator leaves the tank with only GUID_SI_W set.
                                         Select Case gen.Servizio
                                             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                                                edificio.Accumuli(l).GUID_SI_H = collCentraleTermica(i).GUID_SI_H
-                                                edificio.Accumuli(l).GUID_SI_W = collCentraleTermica(i).GUID_SI_W
-                                                edificio.Accumuli(l).GUID_SI_C = ""
+                                                ClGlobal.edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_H = collCentraleTermica(i).GUID_SI_H
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_W = collCentraleTermica(i).GUID_SI_W
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_C = ""
                                             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
-                                                edificio.Accumuli(l).GUID_SI_H = collCentraleTermica(i).GUID_SI_H
-                                                edificio.Accumuli(l).GUID_SI_W = ""
-                                                edificio.Accumuli(l).GUID_SI_C = ""
+                                                ClGlobal.edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_H = collCentraleTermica(i).GUID_SI_H
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_W = ""
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_C = ""
                                             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                                                edificio.Accumuli(l).GUID_SI_H = ""
-                                                edificio.Accumuli(l).GUID_SI_W = collCentraleTermica(i).GUID_SI_W
-                                                edificio.Accumuli(l).GUID_SI_C = ""
+                                                ClGlobal.edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_H = ""
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_W = collCentraleTermica(i).GUID_SI_W
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_C = ""
                                             Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
-                                                edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
-                                                edificio.Accumuli(l).GUID_SI_H = ""
-                                                edificio.Accumuli(l).GUID_SI_W = ""
-                                                edificio.Accumuli(l).GUID_SI_C = collCentraleTermica(i).GUID_SI_C
+                                                ClGlobal.edificio.Accumuli(l).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_H = ""
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_W = ""
+                                                ClGlobal.edificio.Accumuli(l).GUID_SI_C = collCentraleTermica(i).GUID_SI_C
                                         End Select
                                         Exit For
                                     End If
@@ -1275,7 +1275,7 @@ Public Class clDatabase
                         'aggiunto in fase di pulizia nel caso in cui il progettista modifichi il tipo uso
                         'e il tipo d'uso dell'impianto divenga continuo ma aeraulico non sia posibile che sia polivalente
                         '
-                        Dim sistemaimpH As cl_SistemaImpiantistico_H = edificio.SistemiImpiantistici_H.Find(collCentraleTermica(i).GUID_SI_H)
+                        Dim sistemaimpH As cl_SistemaImpiantistico_H = ClGlobal.edificio.SistemiImpiantistici_H.Find(collCentraleTermica(i).GUID_SI_H)
                         If sistemaimpH IsNot Nothing Then
                             ' For an aeraulic or direct H system, Polivalente is cleared. The
                             ' first biomass generator of the plant flagged Polivalente sets it
@@ -1306,47 +1306,47 @@ Public Class clDatabase
         '
         ' adesso mi rimane da verificare che nessun accumulo caso mai
 
-        For i = 0 To edificio.Accumuli.Count - 1
+        For i = 0 To ClGlobal.edificio.Accumuli.Count - 1
             ' A STATODIFATTO generator tank that no generator and no solar system claimed during
             ' this run goes back to non_definito.
-            If edificio.Accumuli(i).Stato = "STATODIFATTO" AndAlso edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.generatore Then
+            If ClGlobal.edificio.Accumuli(i).Stato = "STATODIFATTO" AndAlso ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.generatore Then
                 If Not collautilizzatiinaccumulo.Contains(i) Then
-                    If Not associchiave.ContainsKey(edificio.Accumuli(i).GUID) Then
+                    If Not associchiave.ContainsKey(ClGlobal.edificio.Accumuli(i).GUID) Then
                         'in teoria potrebbe esistere un accumulo che punti ad un generatore assegnato a un SI che punta correttamente ad una e solo una centrale
                         'in tal caso dovrebbe essere trascurato 
-                        edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito
+                        ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito
                     End If
                 End If
             Else
                 ' This branch covers every tank that is not a STATODIFATTO generator tank,
                 ' including ACCUMULO tanks of other states.
-                If edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO Then
+                If ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO Then
                     ' An unlinked ACCUMULO tank goes to the first plant with the same service
                     ' whose SI GUIDs match for every service that service includes.
-                    If edificio.Accumuli(i).GUIDCentrale = "" Then
+                    If ClGlobal.edificio.Accumuli(i).GUIDCentrale = "" Then
                         For J = 0 To collCentraleTermica.Count - 1
-                            If collCentraleTermica(J).Servizio = edificio.Accumuli(i).Servizio Then
+                            If collCentraleTermica(J).Servizio = ClGlobal.edificio.Accumuli(i).Servizio Then
                                 Select Case collCentraleTermica(J).Servizio
                                     Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS
-                                        If collCentraleTermica(J).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
-                                            If collCentraleTermica(J).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
-                                                edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        If collCentraleTermica(J).GUID_SI_H = ClGlobal.edificio.Accumuli(i).GUID_SI_H Then
+                                            If collCentraleTermica(J).GUID_SI_W = ClGlobal.edificio.Accumuli(i).GUID_SI_W Then
+                                                ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                                 Exit For
                                             End If
                                         End If
                                     Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC
-                                        If collCentraleTermica(J).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
-                                            edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        If collCentraleTermica(J).GUID_SI_H = ClGlobal.edificio.Accumuli(i).GUID_SI_H Then
+                                            ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                             Exit For
                                         End If
                                     Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.ACS
-                                        If collCentraleTermica(J).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
-                                            edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        If collCentraleTermica(J).GUID_SI_W = ClGlobal.edificio.Accumuli(i).GUID_SI_W Then
+                                            ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                             Exit For
                                         End If
                                     Case cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFF
-                                        If collCentraleTermica(J).GUID_SI_C = edificio.Accumuli(i).GUID_SI_C Then
-                                            edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
+                                        If collCentraleTermica(J).GUID_SI_C = ClGlobal.edificio.Accumuli(i).GUID_SI_C Then
+                                            ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID
                                             Exit For
                                         End If
                                 End Select
@@ -1360,13 +1360,13 @@ Public Class clDatabase
                         ' recorded, the search looks for the plant that serves the tank's SI. The
                         ' last mismatch checked (C after W after H) decides which plant that is.
                         For J = 0 To collCentraleTermica.Count - 1
-                            If edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID Then
+                            If ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(J).GUID Then
                                 If collCentraleTermica(J).Serve_H Then
-                                    If collCentraleTermica(J).GUID_SI_H <> edificio.Accumuli(i).GUID_SI_H Then
+                                    If collCentraleTermica(J).GUID_SI_H <> ClGlobal.edificio.Accumuli(i).GUID_SI_H Then
                                         incongruenzaTrovata = True
                                         'cerco chi serve il servizio:
                                         For k = 0 To collCentraleTermica.Count - 1
-                                            If collCentraleTermica(k).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
+                                            If collCentraleTermica(k).GUID_SI_H = ClGlobal.edificio.Accumuli(i).GUID_SI_H Then
                                                 guidcentraleorigine = k
                                                 Exit For
                                             End If
@@ -1374,11 +1374,11 @@ Public Class clDatabase
                                     End If
                                 End If
                                 If collCentraleTermica(J).Serve_W Then
-                                    If collCentraleTermica(J).GUID_SI_W <> edificio.Accumuli(i).GUID_SI_W Then
+                                    If collCentraleTermica(J).GUID_SI_W <> ClGlobal.edificio.Accumuli(i).GUID_SI_W Then
                                         incongruenzaTrovata = True
                                         'cerco chi serve il servizio:
                                         For k = 0 To collCentraleTermica.Count - 1
-                                            If collCentraleTermica(k).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
+                                            If collCentraleTermica(k).GUID_SI_W = ClGlobal.edificio.Accumuli(i).GUID_SI_W Then
                                                 guidcentraleorigine = k
                                                 Exit For
                                             End If
@@ -1386,33 +1386,33 @@ Public Class clDatabase
                                     End If
                                 End If
                                 If collCentraleTermica(J).Serve_C Then
-                                    If collCentraleTermica(J).GUID_SI_C <> edificio.Accumuli(i).GUID_SI_C Then
+                                    If collCentraleTermica(J).GUID_SI_C <> ClGlobal.edificio.Accumuli(i).GUID_SI_C Then
                                         incongruenzaTrovata = True
                                         'cerco chi serve il servizio:
                                         For k = 0 To collCentraleTermica.Count - 1
-                                            If collCentraleTermica(k).GUID_SI_C = edificio.Accumuli(i).GUID_SI_C Then
+                                            If collCentraleTermica(k).GUID_SI_C = ClGlobal.edificio.Accumuli(i).GUID_SI_C Then
                                                 guidcentraleorigine = k
                                                 Exit For
                                             End If
                                         Next
                                     End If
                                 End If
-                                edificio.Accumuli(i).Servizio = collCentraleTermica(J).Servizio
-                                edificio.Accumuli(i).GUID_SI_H = collCentraleTermica(J).GUID_SI_H
-                                edificio.Accumuli(i).GUID_SI_C = collCentraleTermica(J).GUID_SI_C
-                                edificio.Accumuli(i).GUID_SI_W = collCentraleTermica(J).GUID_SI_W
+                                ClGlobal.edificio.Accumuli(i).Servizio = collCentraleTermica(J).Servizio
+                                ClGlobal.edificio.Accumuli(i).GUID_SI_H = collCentraleTermica(J).GUID_SI_H
+                                ClGlobal.edificio.Accumuli(i).GUID_SI_C = collCentraleTermica(J).GUID_SI_C
+                                ClGlobal.edificio.Accumuli(i).GUID_SI_W = collCentraleTermica(J).GUID_SI_W
                                 Exit For
                             End If
                         Next
                         ' The move only happens when a plant serving the tank's SI was found.
                         ' Otherwise the tank keeps the GUIDs just copied from its current plant.
                         If incongruenzaTrovata AndAlso guidcentraleorigine <> -1 Then
-                            If Programma.isLogical() Then MsgBox("Attenzione, ho corretto un'incongruenza nell'accumulo: " + edificio.Accumuli(i).Nome, MsgBoxStyle.Critical, "Messaggio solo per ISLOGICAL")
-                            edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(guidcentraleorigine).GUID
-                            edificio.Accumuli(i).Servizio = collCentraleTermica(guidcentraleorigine).Servizio
-                            edificio.Accumuli(i).GUID_SI_H = collCentraleTermica(guidcentraleorigine).GUID_SI_H
-                            edificio.Accumuli(i).GUID_SI_C = collCentraleTermica(guidcentraleorigine).GUID_SI_C
-                            edificio.Accumuli(i).GUID_SI_W = collCentraleTermica(guidcentraleorigine).GUID_SI_W
+                            If Programma.isLogical() Then MsgBox("Attenzione, ho corretto un'incongruenza nell'accumulo: " + ClGlobal.edificio.Accumuli(i).Nome, MsgBoxStyle.Critical, "Messaggio solo per ISLOGICAL")
+                            ClGlobal.edificio.Accumuli(i).GUIDCentrale = collCentraleTermica(guidcentraleorigine).GUID
+                            ClGlobal.edificio.Accumuli(i).Servizio = collCentraleTermica(guidcentraleorigine).Servizio
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_H = collCentraleTermica(guidcentraleorigine).GUID_SI_H
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_C = collCentraleTermica(guidcentraleorigine).GUID_SI_C
+                            ClGlobal.edificio.Accumuli(i).GUID_SI_W = collCentraleTermica(guidcentraleorigine).GUID_SI_W
                         End If
                     End If
                 End If
@@ -1431,9 +1431,9 @@ Public Class clDatabase
         '
         'riarmonizza input progettuali
         '
-        Dim wint As cl_Collezione_SistemaImpiantistico_W = edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
-        Dim hint As cl_Collezione_SistemaImpiantistico_H = edificio.Get_SistemiImpiantistici_H_Attivi("STATODIFATTO")
-        Dim rcint As cl_Collezione_SistemaImpiantistico_C = edificio.Get_SistemiImpiantistici_C_Attivi("STATODIFATTO")
+        Dim wint As cl_Collezione_SistemaImpiantistico_W = ClGlobal.edificio.Get_SistemiImpiantistici_W_Attivi("STATODIFATTO")
+        Dim hint As cl_Collezione_SistemaImpiantistico_H = ClGlobal.edificio.Get_SistemiImpiantistici_H_Attivi("STATODIFATTO")
+        Dim rcint As cl_Collezione_SistemaImpiantistico_C = ClGlobal.edificio.Get_SistemiImpiantistici_C_Attivi("STATODIFATTO")
         '
         Dim rwint As New cl_Collezione_Ramificazioni_W
         Dim rwlocal As New cl_Collezione_Ramificazioni_W
@@ -1856,18 +1856,18 @@ Public Class clDatabase
         '
         clHelperDBSqlCE.ChiudiDB(cndb)
         '
-        For i = 0 To edificio.Accumuli.Count - 1
+        For i = 0 To ClGlobal.edificio.Accumuli.Count - 1
             ' Final pass: a non_definito RISC_E_ACS tank becomes ACCUMULO when a plant serving
             ' both H and W matches its two SI GUIDs, unless that plant already received a solar
             ' tank. In that case the next plant is tried.
-            If edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito And edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS Then
+            If ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.non_definito And ClGlobal.edificio.Accumuli(i).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISC_E_ACS Then
                 For m = 0 To collCentraleTermica.Count - 1
-                    If edificio.Accumuli(i).Serve_H And edificio.Accumuli(i).Serve_W Then
+                    If ClGlobal.edificio.Accumuli(i).Serve_H And ClGlobal.edificio.Accumuli(i).Serve_W Then
                         If collCentraleTermica(m).Serve_H And collCentraleTermica(m).Serve_W Then
-                            If collCentraleTermica(m).GUID_SI_H = edificio.Accumuli(i).GUID_SI_H Then
-                                If collCentraleTermica(m).GUID_SI_W = edificio.Accumuli(i).GUID_SI_W Then
+                            If collCentraleTermica(m).GUID_SI_H = ClGlobal.edificio.Accumuli(i).GUID_SI_H Then
+                                If collCentraleTermica(m).GUID_SI_W = ClGlobal.edificio.Accumuli(i).GUID_SI_W Then
                                     If dicstaccumuli_idcentrale.ContainsKey(collCentraleTermica(m).GUID) Then Continue For
-                                    edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
+                                    ClGlobal.edificio.Accumuli(i).Tipo = cl_Accumulo.E_TIPO.ACCUMULO
                                     Exit For
                                 End If
                             End If
@@ -1924,7 +1924,7 @@ Public Class clDatabase
             'scorro le centrali attive e cancello le associazioni corrette (quindi posso lasciare le congruenze
             '
             Dim guidprimario As New List(Of String)
-            For Each cen As cl_CentraleTermica In edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
+            For Each cen As cl_CentraleTermica In ClGlobal.edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
                 guidprimario.Clear()
                 For i = 0 To statidaeliminare.Count - 1
                     'ho trovato un braccetto da eliminare
@@ -1946,7 +1946,7 @@ Public Class clDatabase
             'cioè le centrali orfane quindi senza stato
             '
             Dim guidsecondario As New List(Of String)
-            For Each cen As cl_CentraleTermica In edificio.CentraliTermiche
+            For Each cen As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                 ' A plant with an empty Stato that is the new side of a remaining pair is deleted.
                 ' For example, "A|B" with A no longer active and B stateless deletes B.
                 If cen.Stato <> String.Empty Then Continue For
@@ -1972,8 +1972,8 @@ Public Class clDatabase
         ' Copies the project-level split settings to every plant while RipartizioneSuCentrale is
         ' false. The flag is then set, so later runs leave per-plant values alone.
         If Not ClGlobal.prog.RipartizioneSuCentrale Then
-            For k = 0 To edificio.CentraliTermiche.Count - 1
-                With edificio.CentraliTermiche(k)
+            For k = 0 To ClGlobal.edificio.CentraliTermiche.Count - 1
+                With ClGlobal.edificio.CentraliTermiche(k)
                     .RipartisciImpianto = ClGlobal.prog.boolRipartisciImpianto
                     .TipoRipartizioneImpianto = ClGlobal.prog.TipoRipartizioneImpianto
                     .ValoreRipartizioneImpianto = ClGlobal.prog.ValoreRipartizioneImpianto
@@ -2047,11 +2047,11 @@ Public Class clDatabase
 
         Dim guidsBuonifotovoltaico As New List(Of String)
         Dim guidsScuolaifotovoltaico As New List(Of String)
-        For i = 0 To edificio.SolariFotovoltaici.Count - 1
-            If edificio.SolariFotovoltaici(i).Stato = "STATODIFATTO" Then
-                guidsBuonifotovoltaico.Add(edificio.SolariFotovoltaici(i).GUID)
+        For i = 0 To ClGlobal.edificio.SolariFotovoltaici.Count - 1
+            If ClGlobal.edificio.SolariFotovoltaici(i).Stato = "STATODIFATTO" Then
+                guidsBuonifotovoltaico.Add(ClGlobal.edificio.SolariFotovoltaici(i).GUID)
             Else
-                guidsScuolaifotovoltaico.Add(edificio.SolariFotovoltaici(i).GUID)
+                guidsScuolaifotovoltaico.Add(ClGlobal.edificio.SolariFotovoltaici(i).GUID)
             End If
         Next
 
@@ -2080,11 +2080,11 @@ Public Class clDatabase
         Next
         Dim guidsBuonitermico As New List(Of String)
         Dim guidsScuolaitermico As New List(Of String)
-        For i = 0 To edificio.SolariTermici.Count - 1
-            If edificio.SolariTermici(i).Stato = "STATODIFATTO" Then
-                guidsBuonitermico.Add(edificio.SolariTermici(i).GUID)
+        For i = 0 To ClGlobal.edificio.SolariTermici.Count - 1
+            If ClGlobal.edificio.SolariTermici(i).Stato = "STATODIFATTO" Then
+                guidsBuonitermico.Add(ClGlobal.edificio.SolariTermici(i).GUID)
             Else
-                guidsScuolaitermico.Add(edificio.SolariTermici(i).GUID)
+                guidsScuolaitermico.Add(ClGlobal.edificio.SolariTermici(i).GUID)
             End If
         Next
 
@@ -2118,45 +2118,45 @@ Public Class clDatabase
         Dim solaridascartare As New List(Of cl_SolareTermico)
         ' Thermal systems not in STATODIFATTO that no scenario substitution names are removed from
         ' the building.
-        For i = 0 To edificio.SolariTermici.Count - 1
-            If edificio.SolariTermici(i).Stato <> "STATODIFATTO" Then
-                If Not listaSOLTERmemory.Contains(edificio.SolariTermici(i).GUID) Then
-                    solaridascartare.Add(edificio.SolariTermici(i))
+        For i = 0 To ClGlobal.edificio.SolariTermici.Count - 1
+            If ClGlobal.edificio.SolariTermici(i).Stato <> "STATODIFATTO" Then
+                If Not listaSOLTERmemory.Contains(ClGlobal.edificio.SolariTermici(i).GUID) Then
+                    solaridascartare.Add(ClGlobal.edificio.SolariTermici(i))
                 End If
             End If
         Next
         For i = 0 To solaridascartare.Count - 1
-            edificio.SolariTermici.Remove(solaridascartare(i))
+            ClGlobal.edificio.SolariTermici.Remove(solaridascartare(i))
         Next
         Dim solaridascartare_f As New List(Of cl_SolareFotovoltaico)
-        For i = 0 To edificio.SolariFotovoltaici.Count - 1
-            If edificio.SolariFotovoltaici(i).Stato <> "STATODIFATTO" Then
-                If Not listaSOLFOmemory.Contains(edificio.SolariFotovoltaici(i).GUID) Then
-                    solaridascartare_f.Add(edificio.SolariFotovoltaici(i))
+        For i = 0 To ClGlobal.edificio.SolariFotovoltaici.Count - 1
+            If ClGlobal.edificio.SolariFotovoltaici(i).Stato <> "STATODIFATTO" Then
+                If Not listaSOLFOmemory.Contains(ClGlobal.edificio.SolariFotovoltaici(i).GUID) Then
+                    solaridascartare_f.Add(ClGlobal.edificio.SolariFotovoltaici(i))
                 End If
             End If
         Next
         For i = 0 To solaridascartare_f.Count - 1
-            edificio.SolariFotovoltaici.Remove(solaridascartare_f(i))
+            ClGlobal.edificio.SolariFotovoltaici.Remove(solaridascartare_f(i))
         Next
         'Scorro raccolta e se nelle sostituzioni di relazione non trovo uno di questi gli tolgo servizio [-1]
         'imposto come stato 0
         '
-        For i = 0 To edificio.SolariTermici.Count - 1
+        For i = 0 To ClGlobal.edificio.SolariTermici.Count - 1
             ' An unset state (-1) becomes ESISTENTE. A STATODIFATTO system under
             ' SoloCERTIFICAZIONE becomes AGGIUNTO instead.
-            If edificio.SolariTermici(i).StatoImpianto = -1 Then
-                edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.ESISTENTE
-                If edificio.SolariTermici(i).Stato = "STATODIFATTO" Then
-                    If ClGlobal.prog.SoloCERTIFICAZIONE Then edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.AGGIUNTO
+            If ClGlobal.edificio.SolariTermici(i).StatoImpianto = -1 Then
+                ClGlobal.edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.ESISTENTE
+                If ClGlobal.edificio.SolariTermici(i).Stato = "STATODIFATTO" Then
+                    If ClGlobal.prog.SoloCERTIFICAZIONE Then ClGlobal.edificio.SolariTermici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.AGGIUNTO
                 End If
             End If
         Next
-        For i = 0 To edificio.SolariFotovoltaici.Count - 1
-            If edificio.SolariFotovoltaici(i).StatoImpianto = -1 Then
-                edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.ESISTENTE
-                If edificio.SolariFotovoltaici(i).Stato = "STATODIFATTO" Then
-                    If ClGlobal.prog.SoloCERTIFICAZIONE Then edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.AGGIUNTO
+        For i = 0 To ClGlobal.edificio.SolariFotovoltaici.Count - 1
+            If ClGlobal.edificio.SolariFotovoltaici(i).StatoImpianto = -1 Then
+                ClGlobal.edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.ESISTENTE
+                If ClGlobal.edificio.SolariFotovoltaici(i).Stato = "STATODIFATTO" Then
+                    If ClGlobal.prog.SoloCERTIFICAZIONE Then ClGlobal.edificio.SolariFotovoltaici(i).StatoImpianto = cl_SolareFotovoltaico.E_STATO_IMPIANTO.AGGIUNTO
                 End If
             End If
         Next

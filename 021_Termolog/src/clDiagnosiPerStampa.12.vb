@@ -97,12 +97,12 @@ Partial Public Class clDiagnosiPerStampa
         ' row order in the printed table follows edificio.UnitàImmobiliari. "N2" uses the current
         ' culture with two decimals, for example 1234.5 prints as "1.234,50" under an Italian
         ' culture.
-        For Each ui As UnitàImmobiliare In edificio.UnitàImmobiliari
-            ds.Tables("UISeV").Rows.Add(ui.Nome, ui.Superficie_2013.ToString("N2"), ui.VolumeLordo_H_2013.ToString("N2"), ui.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(0, ui.GUID, edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(0, ui.GUID, edificio).ToString("N2"))
+        For Each ui As UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
+            ds.Tables("UISeV").Rows.Add(ui.Nome, ui.Superficie_2013.ToString("N2"), ui.VolumeLordo_H_2013.ToString("N2"), ui.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(0, ui.GUID, ClGlobal.edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(0, ui.GUID, ClGlobal.edificio).ToString("N2"))
         Next
         ' The net-area calls take 0 and the unit GUID for unit rows, but 2 and an empty GUID for
         ' this building row.
-        ds.Tables("UISeV").Rows.Add("Intero edificio", edificio.Superficie_2013.ToString("N2"), edificio.VolumeLordo_H_2013.ToString("N2"), edificio.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(2, "", edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(2, "", edificio).ToString("N2"))
+        ds.Tables("UISeV").Rows.Add("Intero ClGlobal.edificio", ClGlobal.edificio.Superficie_2013.ToString("N2"), ClGlobal.edificio.VolumeLordo_H_2013.ToString("N2"), ClGlobal.edificio.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(2, "", ClGlobal.edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(2, "", ClGlobal.edificio).ToString("N2"))
 
         p1.MailMerge.ExecuteNestedGroup(ds, fields)
 '------------------------------------------------------
@@ -118,7 +118,7 @@ Partial Public Class clDiagnosiPerStampa
             ' accumulates the W row of the table.
             Dim ListOre(11) As Double
 
-            Dim griglieEnergia As Object = New clGriglia_EnergiaPrimaria(edificio, prog, folderTemp, True, s3_1.GrigliaEnergie, Nothing, "", False, False, "", False)
+            Dim griglieEnergia As Object = New clGriglia_EnergiaPrimaria(ClGlobal.edificio, prog, folderTemp, True, s3_1.GrigliaEnergie, Nothing, "", False, False, "", False)
             griglieEnergia.Setta_Um(clGriglia_Base.E_UM.kWh)
             griglieEnergia.CreazioneTabelle()
             ' The grid is made tall enough to show every row at once, using the height of row 1
@@ -414,13 +414,13 @@ Partial Public Class clDiagnosiPerStampa
         ' Only heating plants in the "STATODIFATTO" state list their generators. For each
         ' generator, the plant named by GUID_appartenenza leads to the heating system GUID_SI_H,
         ' and that system's type gives the fluid column: Aria, Acqua or Diretto.
-        For Each CT As cl_CentraleTermica In edificio.CentraliTermiche
+        For Each CT As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
             If CT.Serve_H AndAlso CT.Stato = "STATODIFATTO" Then
                 If Not IsNothing(CT.generatori_XML) Then
                     For Each gen As clGeneratoreBase_XML In CT.generatori_XML
-                        For Each CTb In edificio.CentraliTermiche
+                        For Each CTb In ClGlobal.edificio.CentraliTermiche
                             If CTb.GUID = gen.GUID_appartenenza Then
-                                For Each SIH In edificio.SistemiImpiantistici_H
+                                For Each SIH In ClGlobal.edificio.SistemiImpiantistici_H
                                     If SIH.GUID = CTb.GUID_SI_H Then
                                         Select Case SIH.Tipologia
                                             Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaPrim
@@ -457,7 +457,7 @@ Partial Public Class clDiagnosiPerStampa
         If (Not pDiagnosi Is Nothing AndAlso pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 = False) Or (pDiagnosi Is Nothing AndAlso prog.EdificioNonDotatoDiImpianto_RAFF_2013 = False) Then
             'verifica se sono state indicate dei generatori attivi per il raffrescamento
             Dim almenoUno_raff As Boolean = False
-            For Each CT As cl_CentraleTermica In edificio.CentraliTermiche
+            For Each CT As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                 ' This presence check ignores Stato, while the rows below keep only "STATODIFATTO"
                 ' plants. An empty result then disappears through RemoveEmptyGroup.
                 If CT.Serve_C AndAlso Not IsNothing(CT.generatori_XML) AndAlso CT.generatori_XML.Count > 0 Then
@@ -491,15 +491,15 @@ Partial Public Class clDiagnosiPerStampa
                 table = New DictionaryEntry("gen_raff1", String.Empty)
                 fields.Add(table)
                 fluido1 = ""
-                For Each CT As cl_CentraleTermica In edificio.CentraliTermiche
+                For Each CT As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                     If CT.Serve_C AndAlso CT.Stato = "STATODIFATTO" Then
                         If Not IsNothing(CT.generatori_XML) Then
                             For Each gen As clGeneratoreBase_XML In CT.generatori_XML
-                                For Each CTc In edificio.CentraliTermiche
+                                For Each CTc In ClGlobal.edificio.CentraliTermiche
                                     If CTc.GUID = gen.GUID_appartenenza Then
                                         ' Same lookup as for heating, but through the cooling
                                         ' systems and GUID_SI_C.
-                                        For Each SIh In edificio.SistemiImpiantistici_C
+                                        For Each SIh In ClGlobal.edificio.SistemiImpiantistici_C
                                             If SIh.GUID = CTc.GUID_SI_C Then
                                                 Select Case SIh.Tipologia
                                                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaPrim
@@ -535,7 +535,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim almeno_1_Tipo_preraffUTA As Boolean = False
         ' Both flags consider only units in the "STATODIFATTO" state. The loop stops as soon as
         ' both are true, because later units cannot change the result.
-        For Each uta In edificio.UTA
+        For Each uta In ClGlobal.edificio.UTA
             If uta.Stato = "STATODIFATTO" Then
                 If uta.Serve_H = True Then
                     almeno_1_Tipo_prepostRiscUTA = True
@@ -572,7 +572,7 @@ Partial Public Class clDiagnosiPerStampa
             fields.Clear()
             table = New DictionaryEntry("UTA_risc", String.Empty)
             fields.Add(table)
-            For Each uta In edificio.UTA
+            For Each uta In ClGlobal.edificio.UTA
                 ' The heating UTA table lists every existing unit that serves heating. Each row
                 ' carries both its pre/post-heating and pre-cooling coil types.
                 If uta.Serve_H And uta.Stato = "STATODIFATTO" Then 'la serve!
@@ -620,7 +620,7 @@ Partial Public Class clDiagnosiPerStampa
             fields.Clear()
             table = New DictionaryEntry("UTA_raff", String.Empty)
             fields.Add(table)
-            For Each uta In edificio.UTA
+            For Each uta In ClGlobal.edificio.UTA
                 If uta.Serve_C And uta.Stato = "STATODIFATTO" Then 'la serve!
                     Dim tipoPreriscUTA As String = tipoPreriscUTAdaIndiceAStringa(uta.PrePostRiscaldamento_Tipo)
                     Dim tipoPreraffUTA As String = tipoPreraffUTAdaIndiceAStringa(uta.PreRaffrescamento_Tipo)
@@ -673,7 +673,7 @@ Partial Public Class clDiagnosiPerStampa
             Dim collZone = New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFoldertemp, False)
             ' Zones are read from the database with the Simulazione filter, not taken from the
             ' envelope results used for the charts.
-            collZone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Simulazione, edificio, "", True, False, False)
+            collZone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Simulazione, ClGlobal.edificio, "", True, False, False)
             Dim totale As Integer = 0
             For Each ZR As clZonaRiscaldata_11300 In collZone
                 For Each LOC As clLocale_11300 In ZR.collLocali
@@ -746,9 +746,9 @@ Partial Public Class clDiagnosiPerStampa
             ChartClass.NomeFile = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_INVOLUCRO.html")
             ' The first unit's GUID is used as a filter. With centralized heating every zone
             ' counts, otherwise only the zones of the first unit.
-            GUIDUI = edificio.UnitàImmobiliari(0).GUID
+            GUIDUI = ClGlobal.edificio.UnitàImmobiliari(0).GUID
             For Each zr As clZonaRiscaldata_11300 In collZoneRiscaldate
-                If edificio.CENTRALIZZATO_Riscaldamento OrElse zr.GUID_UI = GUIDUI Then
+                If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento OrElse zr.GUID_UI = GUIDUI Then
 
                     ' Signs are set for the balance chart. For heating, transmission and
                     ' ventilation are positive and solar and internal gains negative. For cooling
@@ -826,7 +826,7 @@ Partial Public Class clDiagnosiPerStampa
         If pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI Then
             collZoneRiscaldateHtot = istanzaINVOLUCRO_SDF_TAILORED.ZoneRiscaldate_INV
         Else
-            Dim _ris_Involucro = mdRisultati11300.CalcolaInvolucro(edificio.GUID, ImpiantoACw, edificio, prog, folderTemp)
+            Dim _ris_Involucro = mdRisultati11300.CalcolaInvolucro(ClGlobal.edificio.GUID, ImpiantoACw, ClGlobal.edificio, prog, folderTemp)
             collZoneRiscaldateHtot = _ris_Involucro.ZoneRiscaldate_INV
         End If
 

@@ -338,7 +338,7 @@ Partial Public Class clDiagnosiPerStampa
             cwchartDiagnosi.SvuotaGrafico()
 
             ' insert servizi
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO)
             prezzoStimato += prezzo
             ' Services at zero get no slice. They still add to prezzoStimato, but adding zero
             ' leaves it unchanged.
@@ -347,35 +347,35 @@ Partial Public Class clDiagnosiPerStampa
                 serieColore.Add("H", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RISCALDAMENTO) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("W", prezzo))
                 serieColore.Add("W", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ACQUA_CALDA) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("C", prezzo))
                 serieColore.Add("C", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.RAFFRESCAMENTO) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE_MECCANICA)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE_MECCANICA)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("V", prezzo))
                 serieColore.Add("V", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.VENTILAZIONE_MECCANICA) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("L", prezzo))
                 serieColore.Add("L", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.ILLUMINAZIONE) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.TRASPORTO)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("T", prezzo))

@@ -658,16 +658,16 @@ Partial Public Class clDiagnosiPerStampa
 
                 If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
 
-                    Dim pCentrale_Ante As Archivi.cl_CentraleTermica = edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
-                    pCentrale_Ante.Carica_INPUT_Generatori(edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    Dim pCentrale_Ante As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
+                    pCentrale_Ante.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
                     ' Generator replacements whose old central serves neither heating nor DHW are
                     ' skipped here. The cooling section reads the same Generatore measures again
                     ' and keeps only those whose old central serves cooling, so one replacement
                     ' can appear in both sections.
                     If Not (pCentrale_Ante.Serve_H OrElse pCentrale_Ante.Serve_W) Then Continue For
 
-                    Dim pCentrale_Dopo As Archivi.cl_CentraleTermica = edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleNuova)
-                    pCentrale_Dopo.Carica_INPUT_Generatori(edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    Dim pCentrale_Dopo As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleNuova)
+                    pCentrale_Dopo.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
 
                     ' For each generator replacement three groups are merged in turn: the measure
                     ' with its costs, then the generators of the old central, then those of the
@@ -717,10 +717,10 @@ Partial Public Class clDiagnosiPerStampa
                             ' and the central to its heating system through GUID_SI_H. The first
                             ' match ends each search. A Tipologia outside the three listed cases
                             ' leaves the text unchanged.
-                            For Each pCentrale As Archivi.cl_CentraleTermica In edificio.CentraliTermiche
+                            For Each pCentrale As Archivi.cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                                 If pCentrale.GUID = pGenerator.GUID_appartenenza Then
 
-                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_H In edificio.SistemiImpiantistici_H
+                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                                         If pSistema.GUID = pCentrale.GUID_SI_H Then
 
                                             Select Case pSistema.Tipologia
@@ -774,10 +774,10 @@ Partial Public Class clDiagnosiPerStampa
                     If Not IsNothing(pCentrale_Dopo.generatori_XML) Then
                         For Each pGenerator As Archivi.clGeneratoreBase_XML In pCentrale_Dopo.generatori_XML
 
-                            For Each pCentrale As Archivi.cl_CentraleTermica In edificio.CentraliTermiche
+                            For Each pCentrale As Archivi.cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                                 If pCentrale.GUID = pGenerator.GUID_appartenenza Then
 
-                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_H In edificio.SistemiImpiantistici_H
+                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_H In ClGlobal.edificio.SistemiImpiantistici_H
                                         If pSistema.GUID = pCentrale.GUID_SI_H Then
 
                                             Select Case pSistema.Tipologia
@@ -993,12 +993,12 @@ Partial Public Class clDiagnosiPerStampa
 
                 If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UTAriscaldamento Then
 
-                    Dim pCentrale_Ante As Archivi.cl_UTA = edificio.UTA.Find(pSostituzione.GUIDCentraleDaSostuire)
+                    Dim pCentrale_Ante As Archivi.cl_UTA = ClGlobal.edificio.UTA.Find(pSostituzione.GUIDCentraleDaSostuire)
                     ' UTA replacements whose old unit does not serve heating are left out of
                     ' UTA_risc.
                     If Not pCentrale_Ante.Serve_H Then Continue For
 
-                    Dim pCentrale_Dopo As Archivi.cl_UTA = edificio.UTA.Find(pSostituzione.GUIDCentraleNuova)
+                    Dim pCentrale_Dopo As Archivi.cl_UTA = ClGlobal.edificio.UTA.Find(pSostituzione.GUIDCentraleNuova)
                     Dim PreRiscal_ante As String = tipoPreriscUTAdaIndiceAStringa(pCentrale_Ante.PrePostRiscaldamento_Tipo)
                     Dim PreRiscal_dopo As String = tipoPreriscUTAdaIndiceAStringa(pCentrale_Dopo.PrePostRiscaldamento_Tipo)
                     Dim PreRaffre_ante As String = tipoPreraffUTAdaIndiceAStringa(pCentrale_Ante.PreRaffrescamento_Tipo)
@@ -1062,14 +1062,14 @@ Partial Public Class clDiagnosiPerStampa
             For Each pSostituzione As Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
 
                 If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
-                    Dim pCentrale_Ante As Archivi.cl_CentraleTermica = edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
-                    pCentrale_Ante.Carica_INPUT_Generatori(edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    Dim pCentrale_Ante As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
+                    pCentrale_Ante.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
                     ' In the cooling section, replacements whose old central does not serve
                     ' cooling are skipped.
                     If Not pCentrale_Ante.Serve_C Then Continue For
 
-                    Dim pCentrale_Dopo As Archivi.cl_CentraleTermica = edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleNuova)
-                    pCentrale_Dopo.Carica_INPUT_Generatori(edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    Dim pCentrale_Dopo As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleNuova)
+                    pCentrale_Dopo.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
 
                     pDataset = New DataSet
 
@@ -1110,12 +1110,12 @@ Partial Public Class clDiagnosiPerStampa
                     If Not IsNothing(pCentrale_Ante.generatori_XML) Then
                         For Each pGenerator As Archivi.clGeneratoreBase_XML In pCentrale_Ante.generatori_XML
 
-                            For Each pCentrale As Archivi.cl_CentraleTermica In edificio.CentraliTermiche
+                            For Each pCentrale As Archivi.cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                                 If pCentrale.GUID = pGenerator.GUID_appartenenza Then
 
                                     ' Cooling generators are linked through GUID_SI_C and the list
                                     ' of cooling systems instead of the heating ones.
-                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_C In edificio.SistemiImpiantistici_C
+                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_C In ClGlobal.edificio.SistemiImpiantistici_C
                                         If pSistema.GUID = pCentrale.GUID_SI_C Then
 
                                             Select Case pSistema.Tipologia
@@ -1168,10 +1168,10 @@ Partial Public Class clDiagnosiPerStampa
                         ' be a clPompaDiCalore.
                         For Each pPompa As Archivi.clPompaDiCalore In pCentrale_Dopo.generatori_XML
 
-                            For Each pCentrale As Archivi.cl_CentraleTermica In edificio.CentraliTermiche
+                            For Each pCentrale As Archivi.cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                                 If pCentrale.GUID = pPompa.GUID_appartenenza Then
 
-                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_C In edificio.SistemiImpiantistici_C
+                                    For Each pSistema As Archivi.cl_SistemaImpiantistico_C In ClGlobal.edificio.SistemiImpiantistici_C
                                         If pSistema.GUID = pCentrale.GUID_SI_C Then
 
                                             Select Case pSistema.Tipologia
@@ -1303,11 +1303,11 @@ Partial Public Class clDiagnosiPerStampa
 
                 If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.UTAriscaldamento Then
 
-                    Dim pCentrale_Ante As Archivi.cl_UTA = edificio.UTA.Find(pSostituzione.GUIDCentraleDaSostuire)
+                    Dim pCentrale_Ante As Archivi.cl_UTA = ClGlobal.edificio.UTA.Find(pSostituzione.GUIDCentraleDaSostuire)
                     ' UTA replacements whose old unit does not serve cooling are left out of
                     ' UTA_raff.
                     If Not pCentrale_Ante.Serve_C Then Continue For
-                    Dim pCentrale_Dopo As Archivi.cl_UTA = edificio.UTA.Find(pSostituzione.GUIDCentraleNuova)
+                    Dim pCentrale_Dopo As Archivi.cl_UTA = ClGlobal.edificio.UTA.Find(pSostituzione.GUIDCentraleNuova)
                     Dim PreRiscal_ante As String = tipoPreriscUTAdaIndiceAStringa(pCentrale_Ante.PrePostRiscaldamento_Tipo)
                     Dim PreRiscal_dopo As String = tipoPreriscUTAdaIndiceAStringa(pCentrale_Dopo.PrePostRiscaldamento_Tipo)
                     Dim PreRaffre_ante As String = tipoPreraffUTAdaIndiceAStringa(pCentrale_Ante.PreRaffrescamento_Tipo)

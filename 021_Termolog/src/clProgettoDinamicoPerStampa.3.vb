@@ -395,7 +395,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_DIAGRAMMA_ORARIO_ta.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima1 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima1 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         ' 0.026458 is 2.54 / 96, which turns pixels into centimetres at 96 dpi.
@@ -422,7 +422,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_TEMPERATURE2.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima2 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima2 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima2.Width * 0.026458
@@ -440,7 +440,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_DIAGRAMMA_ORARIO_top.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima1 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima1 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima1.Width * 0.026458
@@ -457,7 +457,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_TEMPERATURE3.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima3 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima3 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima3.Width * 0.026458
@@ -473,7 +473,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_DIAGRAMMA_ORARIO_trm.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima5 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima5 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima5.Width * 0.026458
@@ -490,7 +490,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_TEMPERATURE1.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima6 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima6 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima6.Width * 0.026458
@@ -507,7 +507,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_UNDEROVERH.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima7 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima7 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima7.Width * 0.026458
@@ -524,7 +524,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_DIAGRAMMA_ORARIO_pot.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima1 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima1 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima1.Width * 0.026458
@@ -541,7 +541,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_ORARIO_H1.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima7 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima7 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima7.Width * 0.026458
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -554,7 +554,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_ORARIO_H2.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima11 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima11 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima11.Width * 0.026458
                         ' The toroid chart uses 0.2 instead of 0.85, so it is scaled to a fifth of
@@ -569,7 +569,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_ORARIO_C1.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima7 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima7 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima7.Width * 0.026458
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -582,7 +582,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_STATISTICHE_ORARIO_C3.png")
                     If IO.File.Exists(percorsoGraficoRis) Then
                         TX.Selection.Start = sTf11.Start
-                        Dim ima11 As Image = Immagini.CaricaImmagine(percorsoGraficoRis)
+                        Dim ima11 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima11.Width * 0.026458
                         ' As for the heating toroid chart, the 0.2 factor makes it far smaller

@@ -230,7 +230,7 @@ Partial Public Class clStampaAsseverazione
             parentListCandidateStructure.DisperdeVerso = item.DisperdeVerso
 
             ' The insulation description fills the Coibentazione column.
-            parentListCandidateStructure.posizioneIsolante = item.get_InsufflaggioToString(True)
+            parentListCandidateStructure.posizioneIsolante = item.InsufflaggioToString(True)
 
             parentListStruttureOpache.Add(parentListCandidateStructure)
 
@@ -259,7 +259,7 @@ Partial Public Class clStampaAsseverazione
             End If
 
             parentListCandidateStructure.DisperdeVerso = item.DisperdeVerso
-            parentListCandidateStructure.posizioneIsolante = item.get_InsufflaggioToString(True)
+            parentListCandidateStructure.posizioneIsolante = item.InsufflaggioToString(True)
 
             parentListCopertureTrainate.Add(parentListCandidateStructure)
         Next
@@ -286,7 +286,7 @@ Partial Public Class clStampaAsseverazione
             End If
 
             parentListCandidateStructure.DisperdeVerso = item.DisperdeVerso
-            parentListCandidateStructure.posizioneIsolante = item.get_InsufflaggioToString(True)
+            parentListCandidateStructure.posizioneIsolante = item.InsufflaggioToString(True)
 
             parentListPavimentiTrainate.Add(parentListCandidateStructure)
         Next
@@ -317,7 +317,7 @@ Partial Public Class clStampaAsseverazione
             End If
 
             parentListCandidateStructure.DisperdeVerso = item.DisperdeVerso
-            parentListCandidateStructure.posizioneIsolante = chiusura.get_InsufflaggioToString(True)
+            parentListCandidateStructure.posizioneIsolante = chiusura.InsufflaggioToString(True)
 
             parentListTerrenoTrainate.Add(parentListCandidateStructure)
         Next
@@ -1725,7 +1725,7 @@ Partial Public Class clStampaAsseverazione
         Dim ServeSoloUIUi As Boolean = False
         If Not IsNothing(col) Then
             For ig As Integer = 0 To col.Count - 1
-                If col(ig).get_ServeUI(ui.GUID) Then
+                If col(ig).ServeUI(ui.GUID) Then
                     ServeSoloUIUi = True
                     Exit For
                 End If
@@ -1736,7 +1736,7 @@ Partial Public Class clStampaAsseverazione
 
             ' A row needs PV in the project, a system serving this unit, and a PV entry in the
             ' unit's caps regardless of cost.
-            If ServeSoloUIUi AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Phv) Then
+            If ServeSoloUIUi AndAlso massimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Phv) Then
                 Dim listaId As New List(Of String)
                 Dim PotenzaPicco As Double = 0
                 Dim CapacitaTOT As Double = 0
@@ -1745,7 +1745,7 @@ Partial Public Class clStampaAsseverazione
                 For i As Integer = 0 To col.Count - 1
                     Dim itemSolare = col(i)
                     ' Only systems that serve this unit alone add power and capacity.
-                    If itemSolare.get_ServeSoloUI(ui.GUID) Then
+                    If itemSolare.ServeSoloUI(ui.GUID) Then
                         Dim siig = New Archivi.Solare.clSolarePhv(itemSolare.nomeFileSlrY(foldertemp), "", foldertemp, False, True)
 
                         siig.Carica()
@@ -1760,7 +1760,7 @@ Partial Public Class clStampaAsseverazione
                         ' this unit's area ÷ area of all units the system serves. Example: 20 ×
                         ' 0.2 × 100 / 400 = 1.00.
                         For Each itemUI As Archivi.Edificio.UnitàImmobiliare In Archivi.ClGlobal.edificio.UnitàImmobiliari
-                            If itemSolare.get_ServeUI(itemUI.GUID) Then
+                            If itemSolare.ServeUI(itemUI.GUID) Then
                                 superficieEdificio += itemUI.Superficie_2013
                                 If itemUI.GUID = ui.GUID Then
                                     superfUIsdf = itemUI.Superficie_2013
@@ -1809,7 +1809,7 @@ Partial Public Class clStampaAsseverazione
         nestedGroup1.Add(entry)
         ' The charging points row is added only with the project flag and a Colonnine entry in the
         ' caps; otherwise the group is merged empty and removed.
-        If Archivi.ClGlobal.prog.InterventiProgetto.Colonnine AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine) Then
+        If Archivi.ClGlobal.prog.InterventiProgetto.Colonnine AndAlso massimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine) Then
 
             Dim CostoComplessivoCOLONNINE As Single = 0
 
@@ -1826,7 +1826,7 @@ Partial Public Class clStampaAsseverazione
         entry = New DictionaryEntry("CancellaBarriere", String.Empty)
         nestedGroup1.Add(entry)
         ' The barrier works row follows the same rule as the charging points.
-        If Archivi.ClGlobal.prog.InterventiProgetto.BarriereArchitettoniche AndAlso massimale.get_InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BarrieraArchitettonichee) Then
+        If Archivi.ClGlobal.prog.InterventiProgetto.BarriereArchitettoniche AndAlso massimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BarrieraArchitettonichee) Then
 
             Dim CostoComplessivobarriera As Single = 0
 

@@ -1650,7 +1650,7 @@ Partial Public Class clStampaAsseverazione
 
                                 If Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).Dati_Aggiuntivi.InterventoSuperBonus = True Then
 
-                                    If sistema_fv_db.get_ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).GUID) Then
+                                    If sistema_fv_db.ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).GUID) Then
 
                                         superficie_stanze_sup += Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).Superficie_2013
 
@@ -2086,7 +2086,7 @@ Partial Public Class clStampaAsseverazione
                 If Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).Dati_Aggiuntivi.InterventoSuperBonus = True Then
 
 
-                    If Fv_db.get_ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID) Then
+                    If Fv_db.ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID) Then
 
                         superficie_stanze_sup += Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).Superficie_2013
 

@@ -8,7 +8,7 @@ Partial Public Class clStampaInterventoSuperbonus
     ''' Builds the full scenario report and saves it to NomeFileStampato. The status form, when
     ''' given, is advanced after each group of sections.
     ''' </summary>
-    Public Sub StampaScenario(ByVal scenario As TERMOLOG.Archivi.Certificazione.Scenario, ByVal pGUID_SCENARIO_2013 As String, ByVal pGUID_Legge90 As String, Optional ByRef NomeFileStampato As String = "", Optional numCapitolo As String = "", Optional ByRef status As TERMOLOG.ArchiviUI.frmStatus = Nothing)
+    Public Sub StampaScenario(ByVal scenario As TERMOLOG.Archivi.Certificazione.Scenario, ByVal pGUID_SCENARIO_2013 As String, ByVal pGUID_Legge90 As String, Optional ByRef NomeFileStampato As String = "", Optional numCapitolo As String = "", Optional ByRef status As TERMOLOG.Strumenti.frmStatus = Nothing)
         ' Every error is skipped and execution goes on with the next statement, so a failed
         ' template copy or fill just leaves its file out. That is why each part is added to
         ' ListFilesToPrint only after File.Exists confirms it.

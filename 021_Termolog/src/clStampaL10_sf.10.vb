@@ -22,7 +22,7 @@ Partial Public Class clStampaL10_sf
         'apro il doc come open template
         Dim wordDocument As New Syncfusion.DocIO.DLS.WordDocument
 
-        Dim verifiche_legge90 As VerificheDiLegge.clVerificheLegge90 = get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+        Dim verifiche_legge90 As VerificheDiLegge.clVerificheLegge90 = VerificheLegge90(risultati_2013.GUID_Certificazione)
 
         ' Only 1 selects schema 1; every other byte value takes the schema 2 branch.
         If schema = 1 Then

@@ -97,7 +97,7 @@ Partial Public Class clStampaL10_sf
         Else
 
             ' This can return Nothing, which the next line treats the same as no required check.
-            Dim checkERbase As Termolog.VerificheDiLegge.clVerificheLegge90 = Me.get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+            Dim checkERbase As Termolog.VerificheDiLegge.clVerificheLegge90 = Me.VerificheLegge90(risultati_2013.GUID_Certificazione)
 
             ' A missing check object or an EtaGn check that is not required switches every Schema
             ' 2 table to a single blank row. Only the EtaGn flag drives this; the EtaU flag is
@@ -481,7 +481,7 @@ Partial Public Class clStampaL10_sf
                             ' The limit depends only on the nominal power Pn(False, False). It is
                             ' worked out for every generator, before the category test decides
                             ' whether a row is produced.
-                            Dim limiteGen As Double = md_VerificheDiLegge.get_LIMITE_Legge90_Caldaie_Eta100(centrale.generatori_XML(i).Pn(False, False), False)
+                            Dim limiteGen As Double = md_VerificheDiLegge.LIMITE_Legge90_Caldaie_Eta100(centrale.generatori_XML(i).Pn(False, False), False)
 
                             If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_Gas_e_sim Then
                                 totaleGg += 1
@@ -593,7 +593,7 @@ ProssimaCentrale:
                                     ' 3.456 prints as "3.456" and a limit of 3.1 as "3.10". The
                                     ' comparison uses both unrounded values.
                                     Dim nr As Double = (.CopGueNominale)
-                                    Dim rf As Object = (TERMOLOG.Archivi.md_VerificheDiLegge.get_LIMITE_Legge90_COP_PompeCaloreH(cg3, .Pn(False, False)))
+                                    Dim rf As Object = (TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_Legge90_COP_PompeCaloreH(cg3, .Pn(False, False)))
 
                                     ' The packed string is "name|type|COP|limit|Si/No". A '|'
                                     ' inside NomeGeneratore or TipoPompa would shift the split
@@ -760,7 +760,7 @@ ProssimaCentrale7_2_2_1:
                                 With cg3
                                     ' The cooling limit is taken from the generator alone and is
                                     ' compared with Eta100, not with CopGueNominale.
-                                    Dim rf As Object = (TERMOLOG.Archivi.md_VerificheDiLegge.get_LIMITE_Legge90_EER_PompeCaloreC(cg3))
+                                    Dim rf As Object = (TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_Legge90_EER_PompeCaloreC(cg3))
 
                                     elemGenList.Add(String.Format("{0}|{1}|{2}|{3}|{4}", .NomeGeneratore _
                                                                 , .TipoPompa _
@@ -916,7 +916,7 @@ ProssimaCentrale7_2_2_2:
 
                             End If
 
-                            Dim limiteGen As Double = md_VerificheDiLegge.get_LIMITE_Legge90_Caldaie_Eta100(centrale.generatori_XML(i).Pn(False, False), False)
+                            Dim limiteGen As Double = md_VerificheDiLegge.LIMITE_Legge90_Caldaie_Eta100(centrale.generatori_XML(i).Pn(False, False), False)
 
                             If centrale.generatori_XML(i).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_Gas_e_sim Then
                                 totaleGg += 1
@@ -1018,7 +1018,7 @@ ProssimaCentrale7_2_2_3:
                                     Dim cg3 As TERMOLOG.Archivi.clPompaDiCalore = centrale.generatori_XML(i)
                                     With cg3
                                         Dim nr As Double = (.CopGueNominale)
-                                        Dim rf As Object = (TERMOLOG.Archivi.md_VerificheDiLegge.get_LIMITE_Legge90_COP_PompeCaloreH(cg3, .Pn(False, False)))
+                                        Dim rf As Object = (TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_Legge90_COP_PompeCaloreH(cg3, .Pn(False, False)))
 
                                         elemGenList.Add(String.Format("{0}|{1}|{2}|{3}|{4}", .NomeGeneratore _
                                                                     , .TipoPompa _

@@ -91,7 +91,7 @@ Partial Public Class clStampaL10_sf
 
             Case Archivi.clProgetto.eDECRETO.L10_2018_SEZ_1
         End Select
-        Dim imgTimbro As Image = Nothing
+        Dim imgTimbro As System.Drawing.Image = Nothing
 
         'cerco immagine timbro e la carico
         If dizionarioim.ContainsKey("TIMBRO") Then

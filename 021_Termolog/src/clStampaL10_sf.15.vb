@@ -33,7 +33,7 @@ Partial Public Class clStampaL10_sf
             System.IO.File.Copy(TemplateBase, TemplateLavoro, True)
 
             Dim Vdl As clVerificheLegge90
-            Vdl = get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+            Vdl = VerificheLegge90(risultati_2013.GUID_Certificazione)
 
             ' EsitoComplessivo is reused by section 9.2, so each section sets it before adding its
             ' row.

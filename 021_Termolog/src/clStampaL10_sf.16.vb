@@ -61,7 +61,7 @@ Partial Public Class clStampaL10_sf
 
         ' verifiche may be Nothing. Every later use checks for it, and without it the condensation
         ' column shows "-" and both generator tables get no rows.
-        Dim verifiche As clVerificheLegge90 = get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+        Dim verifiche As clVerificheLegge90 = VerificheLegge90(risultati_2013.GUID_Certificazione)
 
         '------------------------------------------------
         '------ stampa

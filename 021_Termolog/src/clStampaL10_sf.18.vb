@@ -191,7 +191,7 @@ Partial Public Class clStampaL10_sf
             End If
         End Get
     End Property
-    Private ReadOnly Property UnitàDaStampare(ByVal guid As String) As Boolean
+    Default Public ReadOnly Property UnitàDaStampare(ByVal guid As String) As Boolean
         Get
             ' True when the GUID is among the units in play: the superbonus units if the project
             ' is a superbonus one, otherwise all units of the building.

@@ -54,10 +54,10 @@ Partial Public Class clStampaL10_sf
                     ' Grid electricity is taken per unit even when the service is central. This
                     ' loop adds up Qel_ScopertoDaCG for every selected unit and does not look at
                     ' guidUI, unlike the other central tables, which read one central result.
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
                         ' Units for which Me.Item returns False are skipped and add nothing. With
                         ' no unit passing this check, grid electricity totals 0.
-                        If Me.Item(ui.GUID) = False Then Continue For
+                        If Me(ui.GUID) = False Then Continue For
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case clDati.E_SINGOLO_SERVIZIO.Riscaldamento
@@ -349,8 +349,8 @@ Partial Public Class clStampaL10_sf
         Else
             Select Case qualeTabella
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         ' With centralizzatoH True, guidUI is ignored and all selected units add
                         ' to the months. With it False, only the unit whose GUID equals guidUI
                         ' contributes. If no selected unit matches, the months stay zero and the
@@ -387,8 +387,8 @@ Partial Public Class clStampaL10_sf
                 ' Values are accumulated with += because more than one unit may contribute when
                 ' heating is central.
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -411,8 +411,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -435,8 +435,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -459,8 +459,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -483,8 +483,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -507,8 +507,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -531,8 +531,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.kWh.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -555,8 +555,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -579,8 +579,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -603,8 +603,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -627,8 +627,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.MJ.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -653,8 +653,8 @@ Partial Public Class clStampaL10_sf
                 ' Solar output from the units is summed in kWh, and both table kinds share the
                 ' same result as in the central branch.
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -677,8 +677,8 @@ Partial Public Class clStampaL10_sf
                     Next
                     um = clGriglia_Base.E_UM.kWh.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -700,8 +700,8 @@ Partial Public Class clStampaL10_sf
                         End If
                     Next
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -723,8 +723,8 @@ Partial Public Class clStampaL10_sf
                         End If
                     Next
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
-                    For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                        If Me.Item(ui.GUID) = False Then Continue For
+                    For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                        If Me(ui.GUID) = False Then Continue For
                         If centralizzatoH OrElse ui.GUID = guidUI Then
                             For i As Integer = 0 To 11
                                 Select Case singoloServizio
@@ -754,8 +754,8 @@ Partial Public Class clStampaL10_sf
                     ' for a month can only be taken once that month's QpTot and Qp_ren have been
                     ' summed over all counted units.
                     For i As Integer = 0 To 11
-                        For Each ui In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
-                            If Me.Item(ui.GUID) = False Then Continue For
+                        For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
+                            If Me(ui.GUID) = False Then Continue For
                             If centralizzatoH OrElse ui.GUID = guidUI Then
 
                                 Select Case singoloServizio

@@ -19,7 +19,7 @@ Partial Public Class clStampaL10_sf
         Dim wd As New WordDocument
 
         ' May be Nothing. Every section below tests for that and merges a placeholder row instead.
-        Dim VerificaLeggi As VerificheDiLegge.clVerificheLegge90 = get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+        Dim VerificaLeggi As VerificheDiLegge.clVerificheLegge90 = VerificheLegge90(risultati_2013.GUID_Certificazione)
 
         Dim temp As String
         If schema = 1 Then

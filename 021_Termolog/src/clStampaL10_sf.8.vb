@@ -24,7 +24,7 @@ Partial Public Class clStampaL10_sf
 
         ' ver_90 may be Nothing. Each legal-check table below then gets a placeholder row instead
         ' of data.
-        Dim ver_90 As Termolog.VerificheDiLegge.clVerificheLegge90 = get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+        Dim ver_90 As Termolog.VerificheDiLegge.clVerificheLegge90 = VerificheLegge90(risultati_2013.GUID_Certificazione)
 
 
         If schema = 1 Then

@@ -33,7 +33,7 @@ Partial Public Class clStampaL10_sf
         File.Copy(templateDaUsare, TemplateLavoro, True)
 
         ' May be Nothing; every use below checks this first.
-        Dim VerificheLegge_Edificio As VerificheDiLegge.clVerificheLegge = get_VerificheLegge(risultati_2013.GUID_Certificazione)
+        Dim VerificheLegge_Edificio As VerificheDiLegge.clVerificheLegge = VerificheLegge(risultati_2013.GUID_Certificazione)
 
         'ed carica il cap06_sf
         Dim Doc_sf As New Syncfusion.DocIO.DLS.WordDocument
@@ -216,7 +216,7 @@ Partial Public Class clStampaL10_sf
                 '(a)copertura dei carichi elettrici nell'unita
                 '(b)eccedenza di produzione (nel caso siano rispettati i presupposti della Deliberazione 03/2015/R/efr e ss.mm.
                 'selezionata frazione
-                If risultati_2013 Is Nothing OrElse p_ed.GUID = risultati_2013.GUID_Certificazione OrElse PhvLetto_temp.get_ServeUI(risultati_2013.GUID_Certificazione) = True Then
+                If risultati_2013 Is Nothing OrElse p_ed.GUID = risultati_2013.GUID_Certificazione OrElse PhvLetto_temp.ServeUI(risultati_2013.GUID_Certificazione) = True Then
                     Dim frazPhv_den As Double = 0
                     Dim FrazPhv_num As Double = 0
                     For Each UI_J In salvataggio.UnitàImmobiliari

@@ -271,7 +271,7 @@ Partial Public Class clStampaL10_sf
                         ' while SlordaC_TOT collects all of them. For example, units of 40 and 60
                         ' give a total row of 100.
                         SLORDAC = 0
-                        For Each Z As TERMOLOG.Archivi.clProprietaProgetto.TIPO_ZONE In p_prog.IstanzaProprieta.get_gb_Zone_UI(UItemp.GUID)
+                        For Each Z As TERMOLOG.Archivi.clProprietaProgetto.TIPO_ZONE In p_prog.IstanzaProprieta.gb_Zone_UI(UItemp.GUID)
                             ' Zones without cooling add no surface to the cooled area.
                             If Z.RAFFassente Then Continue For
                             Dim S As TERMOLOG.Archivi.Edificio.clSuperficie
@@ -299,7 +299,7 @@ Partial Public Class clStampaL10_sf
                     End If
                 Else
                     RC = UI.Nome
-                    For Each Z As TERMOLOG.Archivi.clProprietaProgetto.TIPO_ZONE In p_prog.IstanzaProprieta.get_gb_Zone_UI(UI.GUID)
+                    For Each Z As TERMOLOG.Archivi.clProprietaProgetto.TIPO_ZONE In p_prog.IstanzaProprieta.gb_Zone_UI(UI.GUID)
                         If Z.RAFFassente Then Continue For
                         Dim S As TERMOLOG.Archivi.Edificio.clSuperficie
                         S = TERMOLOG.Archivi.Edificio.clCollezioneDispersioni_11300.CalcolaSuperficieLordaDisperdente(TERMOLOG.Archivi.clDati.E_CalcolaSLordaDisperdente.ES_RAFF, CStr(Z.id), P_foldertemp, p_prog, Conn)
@@ -425,7 +425,7 @@ Partial Public Class clStampaL10_sf
         '----------------------------------------------------------------
 
 
-        Dim VERIFICHE_LEGGE As Termolog.VerificheDiLegge.clVerificheLegge = get_VerificheLegge(risultati_2013.GUID_Certificazione)
+        Dim VERIFICHE_LEGGE As Termolog.VerificheDiLegge.clVerificheLegge = VerificheLegge(risultati_2013.GUID_Certificazione)
 
         ' This reuses the DataSet from the previous table instead of creating a new one, so "Ms"
         ' and "Yie" are added beside "UnitaContabilizzataC". Table names must stay unique within
@@ -565,7 +565,7 @@ Partial Public Class clStampaL10_sf
                         dizionario.Add("Sfotovolt".ToUpper, Format(SlrPhv.Slorda, "#,##0.00"))
                         ' This column holds the minimum legal power computed from the gross area,
                         ' not the plant's declared power.
-                        dizionario.Add("Pfotovolt".ToUpper, Format(TERMOLOG.Archivi.md_VerificheDiLegge.get_LIMITE_Legge90_PotenzaMinima_PHV(SlrPhv.Slorda, risultati_2013.GUID_Certificazione), "#,##0.00"))
+                        dizionario.Add("Pfotovolt".ToUpper, Format(TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_Legge90_PotenzaMinima_PHV(SlrPhv.Slorda, risultati_2013.GUID_Certificazione), "#,##0.00"))
                     End If
                 End With
             Next

@@ -155,39 +155,39 @@ Public Class clXLS_CarichiEstivi
                                     sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
                                 End If
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = UI.Descrizione
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = Locale.Descrizione
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 ' Per-machine rows leave this column empty and put "-" in the
                                 ' density column. Summary rows do the opposite, so both kinds of
                                 ' row fill the same eight columns.
                                 sheet.Range(Cella).Text = ""
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = "-"
                                 sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = macca.Macchina
 
 
                                 nCol += 1
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).NumberFormat = "#,##0"
                                 sheet.Range(Cella).Number = macca.Potenza
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).NumberFormat = "#,##0"
                                 sheet.Range(Cella).Number = macca.Quantita
                                 nCol += 1
@@ -224,38 +224,38 @@ Public Class clXLS_CarichiEstivi
 
 
                             'INSERT DATI 
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = UI.Descrizione
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = Locale.Descrizione
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "•"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
-                            sheet.Range(Cella).Text = Locale.get_Stringa_Densita(False)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
+                            sheet.Range(Cella).Text = Locale.Stringa_Densita(False)
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "-"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "-"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "-"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
@@ -351,39 +351,39 @@ Public Class clXLS_CarichiEstivi
                                 End If
 
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = UI.Descrizione
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = Locale.Descrizione
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = ""
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = "-"
                                 sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                                 nCol += 1
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).Text = Archivi.Edificio.clLocale_11300.Stringa_TipologiaIlluminazione(macca.Tipologia)
 
                                 nCol += 1
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).NumberFormat = "#,##0"
                                 sheet.Range(Cella).Number = macca.Assorbimento
 
                                 nCol += 1
 
-                                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                                Cella = XLS_AggiornaCella(nCol, nRiga)
                                 sheet.Range(Cella).NumberFormat = "#,##0"
                                 sheet.Range(Cella).Number = macca.Quantita
 
@@ -422,38 +422,38 @@ Public Class clXLS_CarichiEstivi
                                 sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
                             End If
 
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = UI.Descrizione
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = Locale.Descrizione
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "•"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
-                            sheet.Range(Cella).Text = Locale.get_Stringa_Densita(True)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
+                            sheet.Range(Cella).Text = Locale.Stringa_Densita(True)
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "-"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "-"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
                             nCol += 1
-                            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                            Cella = XLS_AggiornaCella(nCol, nRiga)
                             sheet.Range(Cella).Text = "-"
                             sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
@@ -531,33 +531,33 @@ Public Class clXLS_CarichiEstivi
                         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
                     End If
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = UI.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = Locale.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = Locale.Stringa_TipoAttivita
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0"
                     sheet.Range(Cella).Number = Locale.outPRO_C_Con_Accumulo.Fi_int_sen_persona
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0"
                     sheet.Range(Cella).Number = Locale.outPRO_C_Con_Accumulo.Fi_int_lat_persona
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     ' The crowding index and the number of people are alternatives. With
                     ' boolSpecificaNPersone the count is shown and the index column shows "-",
                     ' otherwise the reverse. The coefficient at the end of the row follows the
@@ -570,7 +570,7 @@ Public Class clXLS_CarichiEstivi
                     End If
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0"
                     If Locale.boolSpecificaNPersone Then
                         sheet.Range(Cella).Number = Locale.NPersone
@@ -580,7 +580,7 @@ Public Class clXLS_CarichiEstivi
                     End If
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     ' Shown only for rooms flagged boolOccupazioneBreve.
                     If Locale.boolOccupazioneBreve Then
                         sheet.Range(Cella).NumberFormat = "#,##0.0"
@@ -591,7 +591,7 @@ Public Class clXLS_CarichiEstivi
                     End If
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     If Locale.boolSpecificaNPersone Then
                         sheet.Range(Cella).Text = "-"
@@ -670,24 +670,24 @@ Public Class clXLS_CarichiEstivi
                     Else
                         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
                     End If
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
 
                     sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = UI.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = Locale.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = Locale.PortataAria_Est
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     ' TProgetto_C_PreRaff is shown only when boolPreRaff_ProgettoC is set, and
                     ' Umidita_C_PreUm only when boolPreUm_ProgettoC is set. Otherwise the column
                     ' holds "-".
@@ -700,7 +700,7 @@ Public Class clXLS_CarichiEstivi
                     End If
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     If Locale.boolPreUm_ProgettoC Then
                         sheet.Range(Cella).NumberFormat = "#,##0.0"
                         sheet.Range(Cella).Number = Locale.Umidita_C_PreUm
@@ -710,7 +710,7 @@ Public Class clXLS_CarichiEstivi
                     End If
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0.0"
                     sheet.Range(Cella).Number = Locale.BF
 
@@ -784,19 +784,19 @@ Public Class clXLS_CarichiEstivi
                         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
                     End If
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = UI.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = Locale.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = Locale.PortataAria_Inf
 
                     nCol += 1
@@ -861,34 +861,34 @@ Public Class clXLS_CarichiEstivi
                         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
                     End If
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = istanzaProgetto_C.Edificio.UnitàImmobiliari.Find(UI.GUID_UI).Nome
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = UI.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = Locale.Descrizione
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0.0"
                     sheet.Range(Cella).Number = Locale.SUtile
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0.0"
                     sheet.Range(Cella).Number = Locale.VolumeNetto
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0.0"
                     sheet.Range(Cella).Number = Locale.TProgetto_C
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).NumberFormat = "#,##0.0"
                     sheet.Range(Cella).Number = Locale.Umidita_C
 
@@ -1103,26 +1103,26 @@ Public Class clXLS_CarichiEstivi
                 End If
 
                 'INSERT DATI 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = Disperdente.Codice
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = Disperdente.Elemento_Disperdente
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0"
                 sheet.Range(Cella).Number = Disperdente.beta
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0"
                 sheet.Range(Cella).Number = Disperdente.gamma
 
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If Disperdente.tipoStrutt = E_TIPO_STRUTTURA.disperdenteTrasparente Then
                     sheet.Range(Cella).Text = "-"
                     sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
@@ -1132,25 +1132,25 @@ Public Class clXLS_CarichiEstivi
                 End If
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0.000"
                 sheet.Range(Cella).Number = outPRO_C.g_gl
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPRO_C.ff
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0.000"
                 sheet.Range(Cella).Number = outPRO_C.fshi(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = Disperdente.outPRO_C_Irr.Ii(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 ' The storage factor exists only in the with-accumulation calculation. Otherwise
                 ' "-" holds the column.
                 If ConAccumulo Then
@@ -1161,7 +1161,7 @@ Public Class clXLS_CarichiEstivi
                 End If
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPRO_C.Fi_Irr(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
@@ -1190,14 +1190,14 @@ Public Class clXLS_CarichiEstivi
             sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
         End If
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
 
         ' 1 + 10 = 11, the Fi_Irr column. The columns are Codice, element, beta, gamma, area,
         ' g_gl, ff, fshi, Ii, storage factor and Fi_Irr. The value is the room total from outPro,
         ' not a sum of the rows above.
         nCol += 10
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_Irr(nGiorno_Max, nOra_MAX)
 
         nCol += 1
@@ -1285,11 +1285,11 @@ Public Class clXLS_CarichiEstivi
                 End If
 
                 'INSERT DATI 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = Disperdente.Codice
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
 
                 ' Elements with tipo 3 are indented by the four spaces in spazio.
                 If Disperdente.tipo = 3 Then
@@ -1299,26 +1299,26 @@ Public Class clXLS_CarichiEstivi
                 End If
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = Stringa_TipologiaStruttura(progettoCorrente.IstanzaProprieta.RecuperaStruttura(Disperdente.tipoStrutt, Disperdente.IDStruttura, False))
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = Disperdente.Verso
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0"
                 sheet.Range(Cella).Number = Disperdente.beta
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0"
                 sheet.Range(Cella).Number = Disperdente.gamma
 
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 If Disperdente.tipoStrutt = E_TIPO_STRUTTURA.disperdenteTrasparente Then
                     sheet.Range(Cella).Text = "-"
                     sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
@@ -1328,7 +1328,7 @@ Public Class clXLS_CarichiEstivi
                 End If
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 ' Peso is shown only for horizontal elements and internal walls. Other kinds get
                 ' "-".
                 Select Case Disperdente.tipoStrutt
@@ -1341,20 +1341,20 @@ Public Class clXLS_CarichiEstivi
                 End Select
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).NumberFormat = "#,##0.000"
                 sheet.Range(Cella).Number = Disperdente.U
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPRO_C.btrx
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPRO_C.DeltaTeta(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPRO_C.Fi_Tr(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
@@ -1380,13 +1380,13 @@ Public Class clXLS_CarichiEstivi
             sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
         End If
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
         ' 1 + 11 = 12, the Fi_Tr column. The columns are Codice, element, structure, Verso, beta,
         ' gamma, area, Peso, U, btrx, DeltaTeta and Fi_Tr. The value is the room total at its
         ' peak.
         nCol += 11
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_Tr(nGiorno_Max, nOra_MAX)
         nCol += 1
         nRiga += 1
@@ -1454,7 +1454,7 @@ Public Class clXLS_CarichiEstivi
                     ' spacer, which is where the next block goes.
                     nRiga = nRigaTemp       'Resetto il nRiga al valore originale
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = stringUI
                     nRiga += nRigheOutputMAX    'Aumento di 3
 
@@ -1514,7 +1514,7 @@ Public Class clXLS_CarichiEstivi
                     nCol = nColTemp
                     nRiga = nRigaTemp
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = stringUI
                     nRiga += nRigheOutputMAX
 
@@ -1556,32 +1556,32 @@ Public Class clXLS_CarichiEstivi
         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Aria esterna"
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = locale.PortataAria_Est
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.deltaTeta_aria(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.deltaX_aria(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).NumberFormat = "#,##0.0"
         sheet.Range(Cella).Number = locale.BF
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_sen_aria(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_lat_aria(nGiorno_Max, nOra_MAX)
         nCol += 1
         nRiga += 1
@@ -1592,33 +1592,33 @@ Public Class clXLS_CarichiEstivi
         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaGRIGIAStyle")
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Infiltrazioni"
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = locale.PortataAria_Inf
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.deltaTeta_inf(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.deltaX_inf(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         ' Infiltration has no BF value, so "-" holds the column.
         sheet.Range(Cella).Text = "-"
         sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_sen_inf(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_lat_inf(nGiorno_Max, nOra_MAX)
 
         nCol += 1
@@ -1637,16 +1637,16 @@ Public Class clXLS_CarichiEstivi
             sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
         End If
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
 
         ' 1 + 6 = 7, the sensible column. The latent value follows in column 8.
         nCol += 6
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_sen(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_lat(nGiorno_Max, nOra_MAX)
 
         nCol += 1
@@ -1699,7 +1699,7 @@ Public Class clXLS_CarichiEstivi
                     nCol = nColTemp
                     nRiga = nRigaTemp
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = stringUI
                     nRiga += nRigheOutputMAX
 
@@ -1742,7 +1742,7 @@ Public Class clXLS_CarichiEstivi
         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Persone"
 
         nCol += 1
@@ -1753,7 +1753,7 @@ Public Class clXLS_CarichiEstivi
         nCol += 1
         nCol += 1
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         If ConAccumulo Then
             sheet.Range(Cella).Number = outPro.fattoreAccumulo_ill(nOra_MAX)
         Else
@@ -1762,11 +1762,11 @@ Public Class clXLS_CarichiEstivi
         End If
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_sen_occ(nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_lat_occ(nOra_MAX)
 
         nCol += 1
@@ -1778,7 +1778,7 @@ Public Class clXLS_CarichiEstivi
         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaGRIGIAStyle")
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Illuminazione"
 
         nCol += 1
@@ -1786,7 +1786,7 @@ Public Class clXLS_CarichiEstivi
         nCol += 1
         nCol += 1
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         If ConAccumulo Then
             sheet.Range(Cella).Number = outPro.fattoreAccumulo_ill(nOra_MAX)
         Else
@@ -1795,11 +1795,11 @@ Public Class clXLS_CarichiEstivi
         End If
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_sen_ill(nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "-"
         sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
@@ -1813,7 +1813,7 @@ Public Class clXLS_CarichiEstivi
         sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCAStyle")
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Macchine elettriche"
 
         nCol += 1
@@ -1821,17 +1821,17 @@ Public Class clXLS_CarichiEstivi
         nCol += 1
         nCol += 1
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         ' Machines show "-" for the storage factor and for the latent part.
         sheet.Range(Cella).Text = "-"
         sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_sen_macch(nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "-"
         sheet.Range(Cella).HorizontalAlignment = Excel.ExcelHAlign.HAlignCenter
 
@@ -1852,16 +1852,16 @@ Public Class clXLS_CarichiEstivi
             sheet.Range("A" & nRiga & ":" & letteraMAXfine & nRiga).CellStyle = workbook.Styles("rigaBIANCABoldStyle")
         End If
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Totale"
 
         ' 1 + 6 = 7, the sensible column, with latent in 8.
         nCol += 6
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_sen(nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_lat(nOra_MAX)
 
         nCol += 1
@@ -1918,7 +1918,7 @@ Public Class clXLS_CarichiEstivi
                     nCol = nCol_Temp
                     nRiga = nRiga_Temp
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = stringUI
                     nRiga += nRigheOutputMAX
 
@@ -1989,50 +1989,50 @@ Public Class clXLS_CarichiEstivi
                     ' Column A stays empty, which keeps day and hour in columns 4 and 5 as in the
                     ' per-unit table.
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = UI.Descrizione
 
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = Locale.Descrizione
 
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = (nGiorno_Max + 1).ToString
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = (nOra_MAX + 1).ToString & ":00"
 
                     nCol += 1
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi_Tr(nGiorno_Max, nOra_MAX)
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi_Irr(nGiorno_Max, nOra_MAX)
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi_v_sen(nGiorno_Max, nOra_MAX)
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi_v_lat(nGiorno_Max, nOra_MAX)
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi_int_sen(nOra_MAX)
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi_int_lat(nOra_MAX)
 
                     nCol += 1
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Number = outPro.Fi(nGiorno_Max, nOra_MAX)
 
                     nCol += 1
@@ -2081,7 +2081,7 @@ Public Class clXLS_CarichiEstivi
             nCol = nColTemp
             nRiga = nRigaTemp
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = stringUI
 
             nRiga += nRigheOutputMAX
@@ -2157,12 +2157,12 @@ Public Class clXLS_CarichiEstivi
                 Dim nGiorno_Max As Integer = outPro.nGiorno_MAX
                 Dim nOra_MAX As Integer = outPro.nOra_MAX
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = ""
 
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = UI.Nome
 
                 ' Column nColTemp + 2 stays empty so that day, hour and loads line up with the
@@ -2170,40 +2170,40 @@ Public Class clXLS_CarichiEstivi
                 nCol += 1
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = (nGiorno_Max + 1).ToString
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Text = (nOra_MAX + 1).ToString & ":00"
 
                 nCol += 1
 
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi_Tr(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi_Irr(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi_v_sen(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi_v_lat(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi_int_sen(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi_int_lat(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
-                Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                Cella = XLS_AggiornaCella(nCol, nRiga)
                 sheet.Range(Cella).Number = outPro.Fi(nGiorno_Max, nOra_MAX)
 
                 nCol += 1
@@ -2249,51 +2249,51 @@ Public Class clXLS_CarichiEstivi
         Dim nGiorno_Max As Integer = outPro.nGiorno_MAX
         Dim nOra_MAX As Integer = outPro.nOra_MAX
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = ""
 
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Intero edificio"
 
         nCol += 1
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = (nGiorno_Max + 1).ToString
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = (nOra_MAX + 1).ToString & ":00"
 
         nCol += 1
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_Tr(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_Irr(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_sen(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_v_lat(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_sen(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi_int_lat(nGiorno_Max, nOra_MAX)
 
         nCol += 1
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Number = outPro.Fi(nGiorno_Max, nOra_MAX)
 
         nCol += 1
@@ -2324,7 +2324,7 @@ Public Class clXLS_CarichiEstivi
         nCol = oText.Column
         nRiga = oText.Row
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
 
         ' CarichiEstivi_mese is zero-based. MonthName returns the name in the current culture.
         sheet.Range(Cella).Text = "Calcolo eseguito a " & progettoCorrente.Comune & " (" & progettoCorrente.istanzaComune.Provincia & ") nel mese di " & MonthName(progettoCorrente.CarichiEstivi_mese + 1, False)
@@ -2333,7 +2333,7 @@ Public Class clXLS_CarichiEstivi
         nCol = oText.Column
         nRiga = oText.Row
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         If ConAccumulo Then
             sheet.Range(Cella).Text = "Calcolo CON ACCUMULO"
         Else
@@ -2404,41 +2404,41 @@ Public Class clXLS_CarichiEstivi
 
             'INSERT DATI 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = (nOra + 1).ToString() & ":00"
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi_Tr(nGiorno, nOra)
 
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi_Irr(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi_v_sen(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi_v_lat(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi_int_sen(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi_int_lat(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_UI.Fi(nGiorno, nOra)
 
             nCol += 1
@@ -2504,41 +2504,41 @@ Public Class clXLS_CarichiEstivi
 
             'INSERT DATI 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = (nOra + 1).ToString() & ":00"
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi_Tr(nGiorno, nOra)
 
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi_Irr(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi_v_sen(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi_v_lat(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi_int_sen(nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi_int_lat(nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPro.Fi(nGiorno, nOra)
 
             nCol += 1
@@ -2595,7 +2595,7 @@ Public Class clXLS_CarichiEstivi
                     nCol = nColTemp
                     nRiga = nRigaTemp
 
-                    Cella = get_XLS_AggiornaCella(nCol, nRiga)
+                    Cella = XLS_AggiornaCella(nCol, nRiga)
                     sheet.Range(Cella).Text = stringUI
 
                     nRiga += nRigheOutputMAX
@@ -2676,41 +2676,41 @@ Public Class clXLS_CarichiEstivi
 
             'INSERT DATI 
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = (nOra + 1).ToString() & ":00"
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi_Tr(nGiorno, nOra)
 
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi_Irr(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi_v_sen(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi_v_lat(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi_int_sen(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi_int_lat(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = outPRO_C_Edificio.Fi(nGiorno, nOra)
 
             nCol += 1
@@ -2765,7 +2765,7 @@ Public Class clXLS_CarichiEstivi
             nCol = nColTemp
             nRiga = nRigaTemp
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = stringUI
 
             nRiga += nRigheOutputMAX
@@ -2792,7 +2792,7 @@ Public Class clXLS_CarichiEstivi
         nCol = oText.Column
         nRiga = oText.Row
         'nCol: la prima occorrenza, anche se si suppone che ce ne sia solo una
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = istanzaProgetto_C.outPRO_C_Ext.Escursione_giornaliera(nGiorno) & "°C"
 
         'DATI CLIMATICI
@@ -2835,21 +2835,21 @@ Public Class clXLS_CarichiEstivi
             End If
 
             'insert dati 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Text = (nOra + 1).ToString() & ":00"
 
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).NumberFormat = "#,##0.0"
             sheet.Range(Cella).Number = istanzaProgetto_C.outPRO_C_Ext.Temperatura_Corretta(nGiorno, nOra)
 
             nCol += 1
 
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).Number = istanzaProgetto_C.outPRO_C_Ext.Radiazione(nGiorno, nOra)
 
             nCol += 1
-            Cella = get_XLS_AggiornaCella(nCol, nRiga)
+            Cella = XLS_AggiornaCella(nCol, nRiga)
             sheet.Range(Cella).NumberFormat = "#,##0.0"
             sheet.Range(Cella).Number = istanzaProgetto_C.outPRO_C_Ext.Umidita(nGiorno, nOra)
 
@@ -2878,14 +2878,14 @@ Public Class clXLS_CarichiEstivi
         nCol = oText.Column
         nRiga = oText.Row
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "Calcolo eseguito il giorno " & (nGiorno + 1).ToString & " nel mese di " & MonthName(progettoCorrente.CarichiEstivi_mese + 1, False)
 
         oText = sheet.FindFirst("[LogCalcoloAccumulo]", ExcelFindType.Text)
         nCol = oText.Column
         nRiga = oText.Row
 
-        Cella = get_XLS_AggiornaCella(nCol, nRiga)
+        Cella = XLS_AggiornaCella(nCol, nRiga)
         If ConAccumulo Then
             sheet.Range(Cella).Text = "Calcolo CON ACCUMULO"
         Else

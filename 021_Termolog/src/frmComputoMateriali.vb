@@ -28,7 +28,7 @@ Public Class frmComputoMateriali
     ''' It is assigned in the Shown handler. Its ProcessataUnaStruttura event advances the progress
     ''' bar.
     ''' </summary>
-    WithEvents pComputo As clComputo
+    WithEvents pComputo As Itaca.clComputo
     Dim pNomeDB As String = ""
     Dim pFolderTemp As String
 

@@ -46,7 +46,7 @@ Partial Public Class frmStampaDiagnosi
         Try
             Dim Scenari1 As New TERMOLOG.Archivi.Certificazione.Scenari(guidScenari, ClGlobal.folderTemp)
             Scenari1.Carica(True)
-            RibbonControl.initExpandable2(Me.ExpandablePanelDocumenti)
+            TERMOLOG.Strumenti.RibbonControl.initExpandable2(Me.ExpandablePanelDocumenti)
             pGUID = pGuid2
             pGUIDscenari = guidScenari
             scenari = Scenari1

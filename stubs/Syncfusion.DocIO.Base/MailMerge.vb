@@ -43,11 +43,12 @@ Namespace Syncfusion.DocIO.DLS
             Next
         End Sub
 
-        Private Sub ExecuteGroup(name As String, rows As DataRow())
+        Private Sub ExecuteGroup(name As String, rows As DataRow(), Optional perOccurrence As List(Of DataRow()) = Nothing)
             Dim done As New HashSet(Of WMergeField)
             Do
                 Dim start = FindField(Function(f) IsMarker(f, name, True) AndAlso Not done.Contains(f))
                 If start Is Nothing Then Exit Do
+                If perOccurrence IsNot Nothing Then rows = If(done.Count < perOccurrence.Count, perOccurrence(done.Count), New DataRow() {})
                 done.Add(start)
                 Dim p1 = start.OwnerParagraph
                 Dim [end] = FindField(Function(f) IsMarker(f, name, False))
@@ -200,6 +201,62 @@ Namespace Syncfusion.DocIO.DLS
             Next
             table.Rows.Add(row)
             Execute(table)
+        End Sub
+
+        ''' <summary>Merges the group of the table's name with its rows; a row value that is a list of rows fills, in each copy, the nested group named by its key.</summary>
+        Public Sub ExecuteNestedGroup(dataTable As MailMergeDataTable)
+            Dim items As New List(Of IDictionary(Of String, Object))
+            For Each o In dataTable.SourceData
+                items.Add(CType(o, IDictionary(Of String, Object)))
+            Next
+            ExecuteDictionaryGroup(dataTable.GroupName, New List(Of List(Of IDictionary(Of String, Object))) From {items})
+        End Sub
+
+        ''' <summary>The k-th copy of the group in the document takes the k-th list of rows.</summary>
+        Private Sub ExecuteDictionaryGroup(name As String, perOccurrence As List(Of List(Of IDictionary(Of String, Object))))
+            Dim table As New DataTable(name)
+            Dim nested As New List(Of String)
+            For Each items In perOccurrence
+                For Each d In items
+                    For Each kv In d
+                        If TypeOf kv.Value Is IEnumerable AndAlso Not TypeOf kv.Value Is String Then
+                            If Not nested.Contains(kv.Key) Then nested.Add(kv.Key)
+                        ElseIf Not table.Columns.Contains(kv.Key) Then
+                            table.Columns.Add(kv.Key, GetType(Object))
+                        End If
+                    Next
+                Next
+            Next
+            Dim rows As New List(Of DataRow())
+            For Each items In perOccurrence
+                Dim list As New List(Of DataRow)
+                For Each d In items
+                    Dim r = table.NewRow()
+                    For Each kv In d
+                        If table.Columns.Contains(kv.Key) Then r(kv.Key) = If(kv.Value, DBNull.Value)
+                    Next
+                    table.Rows.Add(r)
+                    list.Add(r)
+                Next
+                rows.Add(list.ToArray())
+            Next
+            ExecuteGroup(name, Nothing, rows)
+            For Each key In nested
+                Dim child As New List(Of List(Of IDictionary(Of String, Object)))
+                For Each items In perOccurrence
+                    For Each d In items
+                        Dim l As New List(Of IDictionary(Of String, Object))
+                        Dim v As Object = Nothing
+                        If d.TryGetValue(key, v) AndAlso TypeOf v Is IEnumerable Then
+                            For Each o In CType(v, IEnumerable)
+                                l.Add(CType(o, IDictionary(Of String, Object)))
+                            Next
+                        End If
+                        child.Add(l)
+                    Next
+                Next
+                ExecuteDictionaryGroup(key, child)
+            Next
         End Sub
     End Class
 End Namespace

@@ -145,5 +145,23 @@ Namespace Syncfusion.XlsIO
                 Next
             Next
         End Sub
+        ' The horizontal alignment of the cells; each cell keeps the rest of its format.
+        Public Property HorizontalAlignment As ExcelHAlign Implements IRange.HorizontalAlignment
+            Get
+                Return If(GetCell(True).CellStyle.Alignment = NPOI.SS.UserModel.HorizontalAlignment.Center, ExcelHAlign.HAlignCenter, CType(0, ExcelHAlign))
+            End Get
+            Set(value As ExcelHAlign)
+                Dim wb = sheet.Workbook
+                For i As Integer = r To r2
+                    For j As Integer = c To c2
+                        Dim cell = CellAt(i, j)
+                        Dim st = wb.CreateCellStyle()
+                        st.CloneStyleFrom(cell.CellStyle)
+                        If value = ExcelHAlign.HAlignCenter Then st.Alignment = NPOI.SS.UserModel.HorizontalAlignment.Center
+                        cell.CellStyle = st
+                    Next
+                Next
+            End Set
+        End Property
     End Class
 End Namespace

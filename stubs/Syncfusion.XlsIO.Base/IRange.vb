@@ -10,5 +10,6 @@ Namespace Syncfusion.XlsIO
         Property NumberFormat As String
         Sub CopyTo(destination As IRange)
         Sub CopyTo(destination As IRange, options As ExcelCopyRangeOptions)
+        Property HorizontalAlignment As ExcelHAlign
     End Interface
 End Namespace

@@ -266,11 +266,12 @@ Namespace Elementi
         End Function
 
         ''' <summary>
-        ''' Rows sharing an IdMateriale get new ids after the highest one; the first keeps it.
+        ''' Rows sharing an IdMateriale get new ids after the highest one; the first keeps it. True when some were found.
         ''' </summary>
-        Public Shared Sub EliminaDoppioni(nomeDB As String)
+        Public Shared Function EliminaDoppioni(nomeDB As String) As Boolean
             On Error Resume Next
             Dim id As Integer = GetNewID(nomeDB)
+            Dim trovati As Boolean
             Dim cnn As SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
             Using cmd As SqlCeCommand = cnn.CreateCommand
                 cmd.CommandText = "SELECT IdMateriale,[GUID] FROM Materiali"
@@ -281,6 +282,7 @@ Namespace Elementi
                     If visti.Contains(reader(0)) Then doppi.Add(CStr(reader(1))) Else visti.Add(reader(0))
                 Loop
                 reader.Close()
+                trovati = doppi.Count > 0
                 cmd.CommandText = "UPDATE Materiali SET IdMateriale=@id WHERE [GUID]=@g"
                 For Each g In doppi
                     cmd.Parameters.Clear()
@@ -291,7 +293,8 @@ Namespace Elementi
                 Next
             End Using
             cnn.Close()
-        End Sub
+            Return trovati
+        End Function
 
         ''' <summary>
         ''' Copies the current row of rsA into Materiali through cmdR. With skipID the row gets the

@@ -37,7 +37,7 @@ Partial Public Class Relazione
     ''' plain sum. A table value with no case below leaves res at zero, so the function returns 0
     ''' for it rather than failing.
     ''' </summary>
-    Private Function CalcolaNearby(singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO, qualeTabella As TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA) As Double
+    Private Function CalcolaNearby(singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO, qualeTabella As TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA) As Double
         ' From here on any run-time error is ignored and execution goes on with the next
         ' statement. This covers a unit or plant calculation object that is Nothing, or an array
         ' with fewer than twelve months. The statement that failed adds nothing, so that month
@@ -75,7 +75,7 @@ Partial Public Class Relazione
                 ' Grid electricity is summed over the units even when the service is centralized.
                 ' It uses the same per-unit outPhv results as the independent branch, so both
                 ' branches give the same figure for this table.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
 
                     ' Units are the outer loop and months the inner one; each unit's twelve values
                     ' are added before moving to the next unit.
@@ -96,7 +96,7 @@ Partial Public Class Relazione
 
                 ' Each fuel case copies the plant's monthly Qdel_i_ array for that fuel as it is.
                 ' No division is applied, unlike the grid electricity case above.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
@@ -107,7 +107,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -119,7 +119,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -132,7 +132,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -145,7 +145,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -157,7 +157,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -170,7 +170,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -182,7 +182,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -194,7 +194,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
 
 
                     For i As Integer = 0 To 11
@@ -207,7 +207,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
 
 
                     For i As Integer = 0 To 11
@@ -221,7 +221,7 @@ Partial Public Class Relazione
                     Next
 
                 ' Heat pump production comes straight from the plant's monthly Qos_POMPE values.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -236,7 +236,7 @@ Partial Public Class Relazione
                 ' Solar production and on-site solar electricity are both filled from the same
                 ' Q_sol_out array. For a given service the two tables therefore always show the
                 ' same numbers.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -251,7 +251,7 @@ Partial Public Class Relazione
                 ' Renewable, non-renewable and total primary energy are read from three separate
                 ' plant arrays. Nothing here checks that renewable plus non-renewable equals the
                 ' total.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -263,7 +263,7 @@ Partial Public Class Relazione
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -276,7 +276,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
 
 
                     For i As Integer = 0 To 11
@@ -291,7 +291,7 @@ Partial Public Class Relazione
 
                 ' For QR the plant's own monthly QR values are used as they are. No ratio is
                 ' computed in this branch, unlike the per-unit branch below.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.QR
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.QR
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
@@ -312,7 +312,7 @@ Partial Public Class Relazione
                 ' Per-unit branch. Every case adds (+=) each unit's monthly value onto res, so
                 ' res(i) ends up as the sum over all units. With no units every month stays 0.
                 ' Only this branch has transport (Img) cases, read from the unit's T results.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
@@ -332,7 +332,7 @@ Partial Public Class Relazione
 
                 ' Fuels are read from each unit's out_UnitaCalcolo?_2013 object and added without
                 ' conversion. Only grid electricity is divided by 3.6.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -349,7 +349,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -365,7 +365,7 @@ Partial Public Class Relazione
                         Next
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -383,7 +383,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -400,7 +400,7 @@ Partial Public Class Relazione
 
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -416,7 +416,7 @@ Partial Public Class Relazione
                         Next
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
@@ -433,7 +433,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -447,7 +447,7 @@ Partial Public Class Relazione
                         Next
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -462,7 +462,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
@@ -478,7 +478,7 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
@@ -494,7 +494,7 @@ Partial Public Class Relazione
                     Next
 
                 ' Heat pump production adds up Qos_POMPE over all units, month by month.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -513,7 +513,7 @@ Partial Public Class Relazione
 
                 ' As in the centralized branch, both solar tables share Q_sol_out and always give
                 ' the same total.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
                         For i As Integer = 0 To 11
@@ -530,7 +530,7 @@ Partial Public Class Relazione
 
                 ' Renewable, non-renewable and total primary energy are summed over the units
                 ' independently of one another.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -547,7 +547,7 @@ Partial Public Class Relazione
 
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -563,7 +563,7 @@ Partial Public Class Relazione
                         Next
 
                     Next
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
 
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
 
@@ -582,7 +582,7 @@ Partial Public Class Relazione
 
                 ' QR is not summed over units. It is rebuilt each month from the units' summed
                 ' renewable and total primary energy.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.QR
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.QR
                     'VA FATTO LA RINNOVABILE * 100 / IL FABBISOGNO TOTALE
 
                     Dim fabbisogno(11) As Double

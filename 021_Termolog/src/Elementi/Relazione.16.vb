@@ -25,10 +25,10 @@ Namespace Elementi
         ''' returns one row per structure, keyed by its Descrizione. Two structures with the same
         ''' Descrizione make Add throw.
         ''' </summary>
-        Private Function Tabella_VERIFICA_CondensaInterstiziale(cnn As SqlCeConnection) As Dictionary(Of String, Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA)
+        Private Function Tabella_VERIFICA_CondensaInterstiziale(cnn As SqlCeConnection) As Dictionary(Of String, TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA)
             ' On Error Resume Next
 
-            Dim ris As New Dictionary(Of String, Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA)
+            Dim ris As New Dictionary(Of String, TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA)
             Dim struttureTemp As SqlCeDataReader
             Dim comStruttureTemp As SqlCeCommand = cnn.CreateCommand
 
@@ -125,7 +125,7 @@ Namespace Elementi
 ' This label is reached both after all 12 months and after an early exit from the loop.
 finito:
                         If verOK Then
-                            Dim RV_VER_COND_int As Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA
+                            Dim RV_VER_COND_int As TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA
 
                             RV_VER_COND_int.Descrizione = struttureTemp.Item("Descrizione")
                             RV_VER_COND_int.Valore = 0
@@ -137,7 +137,7 @@ finito:
 
                             ris.Add(struttureTemp.Item("Descrizione"), RV_VER_COND_int)
                         Else
-                            Dim RV_VER_COND_int As Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA
+                            Dim RV_VER_COND_int As TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA
 
                             If superatoMax Then
                                 valoreMaxCondensa = ValoreCondensa
@@ -188,10 +188,10 @@ finito:
         ''' with the structure's minimum factor. The row uses the same Descrizione key as the
         ''' interstitial table.
         ''' </summary>
-        Private Function Tabella_VERIFICA_CondensaSuperficiale(cnn As SqlCeConnection) As Dictionary(Of String, Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA)
+        Private Function Tabella_VERIFICA_CondensaSuperficiale(cnn As SqlCeConnection) As Dictionary(Of String, TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA)
             ' On Error Resume Next
 
-            Dim ris As New Dictionary(Of String, Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA)
+            Dim ris As New Dictionary(Of String, TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA)
 
             Dim struttureTemp As SqlCeDataReader
             Dim comStruttureTemp As SqlCeCommand = cnn.CreateCommand
@@ -222,7 +222,7 @@ finito:
                         CC = Nothing
                         VerificaGlaser = Nothing
 
-                        Dim RV_VER_COND_SUP As Strumenti.clGriglia_Verifiche.E_RIGA_VERIFICA
+                        Dim RV_VER_COND_SUP As TERMOLOG.clGriglia_Verifiche.E_RIGA_VERIFICA
 
                         RV_VER_COND_SUP.Descrizione = struttureTemp.Item("Descrizione")
                         RV_VER_COND_SUP.Valore = FRSIi

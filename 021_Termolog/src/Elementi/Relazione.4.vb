@@ -150,36 +150,36 @@ Partial Public Class Relazione
                         ' Alignment is set right after each write so it applies to the cell the
                         ' write has just left selected. Moving it away from its write aligns the
                         ' wrong cell.
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         ' Only the unit name changes from row to row. Index, limit and verdict
                         ' come from Cert_H on every row.
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Format(Cert_H.HprimoT_PRO, "#,##0.000"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.HprimoT_limite_PRO.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         ' The check is strict, so a value equal to the limit prints NO.
                         If Cert_H.HprimoT_PRO < Cert_H.HprimoT_limite_PRO Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "SI")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         Else
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "NO")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         End If
                         r += 1
                     Next
                     If Edificio.CENTRALIZZATO_Riscaldamento Then
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Intero Edificio ")
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Format(Cert_H.HprimoT_PRO, "#,##0.000"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.HprimoT_limite_PRO.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         If Cert_H.HprimoT_PRO < Cert_H.HprimoT_limite_PRO Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "SI")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         Else
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "NO")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         End If
                     End If
                 Case "HPRIMOT"
@@ -230,20 +230,20 @@ Partial Public Class Relazione
                     For p As Integer = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
                         Dim value As Double = Cert2.Epix7_EDIFICIO_RIFERIMENTO_PROGETTO_ASolEst_ASupUtile(ClGlobal.edificio.UnitàImmobiliari(p).GUID, Nothing)
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, ClGlobal.edificio.UnitàImmobiliari(p).Nome)
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Format(value, "#,##0.000"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         ' Each unit's limit depends on its own intended use, so units in the same
                         ' building can have different limits.
                         Dim ASOLESTLIM As Double = clFunzioni_11300.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO_ASolEst_ASupUtile_Limite(ClGlobal.edificio.UnitàImmobiliari(p).function_DestinazioneUso(progettoCorrente))
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, ASOLESTLIM)
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         If value < ASOLESTLIM Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "SI")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         Else
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "NO")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         End If
                         r += 1
                     Next
@@ -253,17 +253,17 @@ Partial Public Class Relazione
                         ' the rounded value.
                         value = Cert_H.ASolEst_ASupUtile.ToString("N4")
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Intero Edificio ")
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Format(value, "#,##0.000"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.ASolEst_ASupUtile_limite_PRO)
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         If value < Cert_H.ASolEst_ASupUtile_limite_PRO Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "SI")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         Else
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, "NO")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         End If
                     End If
                 Case "ASOLEST_LIM"
@@ -285,34 +285,34 @@ Partial Public Class Relazione
                     If Edificio.CENTRALIZZATO_Riscaldamento Then
                         Dim r As Integer = 3
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Intero Edificio")
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, "ed. reale")
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 2, "ed. riferimento")
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 2, "Verifica")
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.Ep_invol_H.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 3, Cert_H.Ep_invol_H_limite_PRO.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 3, IIf(Cert_H.Ep_invol_H < Cert_H.Ep_invol_H_limite_PRO, "Si", "No"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, Cert_H.Ep_invol_C.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 4, Cert_H.Ep_invol_C_limite_PRO.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 4, IIf(Cert_H.Ep_invol_C < Cert_H.Ep_invol_C_limite_PRO, "Si", "No"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 5, Cert_H.Ep_gl_tot.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 5, Cert_H.Ep_gl_Limite_tot_PRO.ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 5, IIf(Cert_H.Ep_gl_tot < Cert_H.Ep_gl_Limite_tot_PRO, "Si", "No"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                         Dim lim As Double = ""
 
@@ -335,18 +335,18 @@ Partial Public Class Relazione
                         End If
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 6, Cert_H.Eta_g_H_tot.ToString("N3"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 6, lim.ToString("N3"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 6, IIf(Cert_H.Eta_g_H_tot < lim, "Si", "No"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 7, Cert_H.Eta_g_W_tot.ToString("N3"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 7, Cert_H.Eta_g_W_limite_nren_PRO.ToString("N3"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 7, IIf(Cert_H.Eta_g_W_tot < Cert_H.Eta_g_W_limite_nren_PRO, "Si", "No"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                         If progettoCorrente.IsLombardia Then
                             If progettoCorrente.SoloCERTIFICAZIONE Then
@@ -364,11 +364,11 @@ Partial Public Class Relazione
 
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 8, Cert_H.Eta_g_C_tot.ToString("N3"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 8, lim.ToString("N3"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 8, IIf(Cert_H.Eta_g_C_tot < lim, "Si", "No"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                     Else
                         ' Each unit takes a block of four rows: real, reference, check, and a
@@ -385,58 +385,58 @@ Partial Public Class Relazione
                             Dim c As New Archivi.clCertificazione_OUTPUT("", folderTemp, ClGlobal.edificio.UnitàImmobiliari(p).GUID, False, False, False, False, "", TipoOutput_Impianto, False)
                             c.CaricaDaXML()
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, ClGlobal.edificio.UnitàImmobiliari(p).Nome)
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, "ed. reale")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 2, "ed. riferimento")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 2, "Verifica")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, c.Ep_invol_H.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 3, c.Ep_invol_H_limite_PRO.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 3, IIf(c.Ep_invol_H < c.Ep_invol_H_limite_PRO, "Si", "No"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 4, c.Ep_invol_C.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 4, c.Ep_invol_C_limite_PRO.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 4, IIf(c.Ep_invol_C < c.Ep_invol_C_limite_PRO, "Si", "No"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 5, c.Ep_gl_tot.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 5, c.Ep_gl_Limite_tot_PRO.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 5, IIf(c.Ep_gl_tot < c.Ep_gl_Limite_tot_PRO, "Si", "No"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             ' Per-unit blocks use two decimals for efficiencies and always compare
                             ' them with the vRIF limits. There is no regional or
                             ' certification-only branch here, unlike the centralized block.
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 6, c.Eta_g_H_tot.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 6, c.Eta_g_H_limite_vRIF_tot_PRO.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 6, IIf(c.Eta_g_H_tot < c.Eta_g_H_limite_vRIF_tot_PRO, "Si", "No"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 7, c.Eta_g_W_tot.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 7, c.Eta_g_W_limite_nren_PRO.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 7, IIf(c.Eta_g_W_tot < c.Eta_g_W_limite_nren_PRO, "Si", "No"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 8, c.Eta_g_C_tot.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 1, 8, c.Eta_g_C_limite_vRIF_tot_PRO.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r + 2, 8, IIf(c.Eta_g_C_tot < c.Eta_g_C_limite_vRIF_tot_PRO, "Si", "No"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
 
                             r += 4
                         Next
@@ -632,33 +632,33 @@ Partial Public Class Relazione
 
                         If Cert_H.Qdel_i_SOL > 0 Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia termica da solare termico")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, "kWh")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.Qdel_i_SOL.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
                             r = r + 1
                         End If
 
                         If Cert_H.Qdel_i_PHV > 0 Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia elettrica da solare fotovoltaico")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, "kWh")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.Qdel_i_PHV.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             r = r + 1
                         End If
 
 
                         If Cert_H.Qdel_i_POMPA_DI_CALORE > 0 Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia entalpica prelevata all'ambiente")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, "kWh")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Cert_H.Qdel_i_POMPA_DI_CALORE.ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             r = r + 1
                         End If
                     Else
@@ -767,21 +767,21 @@ Partial Public Class Relazione
 
                             If vettoreProdotto(iindici) = 0 And iindici <> 0 And iindici <> 1 Then Continue For
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia elettrica da solare fotovoltaico")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, IIf(iindici = 0, "H", IIf(iindici = 1, "W", IIf(iindici = 2, "C", IIf(iindici = 3, "L", IIf(iindici = 4, "V", IIf(iindici = 5, "T", "-")))))))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, vettoreProdotto(iindici).ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             r = r + 1
                         Next
                         For iindici As Integer = 0 To 5
                             If vettoreProdotto(iindici + 5) = 0 And iindici <> 0 And iindici <> 1 Then Continue For
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia termica da solare termico")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, IIf(iindici = 0, "H", IIf(iindici = 1, "W", IIf(iindici = 2, "C", IIf(iindici = 3, "L", IIf(iindici = 4, "V", IIf(iindici = 5, "T", "-")))))))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, vettoreProdotto(iindici + 5).ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             r = r + 1
                         Next
 
@@ -895,11 +895,11 @@ Partial Public Class Relazione
                         ' category or unit name containing "|" would shift the columns.
                         Dim w() As String = listariga(i).Split("|"c)
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, w(0))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, w(1))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, w(2))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                         r = r + 1
 
                     Next
@@ -913,13 +913,13 @@ Partial Public Class Relazione
                     If IsLombardia Then
                         If Cert_H.Qdel_i_EXP_ENERGIA_ELETTRICA > 0 Then
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia elettrica esportata")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, "kWh")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             ' Divided by 3.6 to print kWh, since 1 kWh = 3.6 MJ. Example: 36,000
                             ' becomes 10,000.00.
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, (Cert_H.Qdel_i_EXP_ENERGIA_ELETTRICA / 3.6).ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                         End If
                     Else
                         Array.Clear(Valori, 0, Valori.Length)
@@ -964,11 +964,11 @@ Partial Public Class Relazione
                             ' rows even at zero.
                             If Valori(i) = 0 AndAlso i > 1 Then Continue For
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia elettrica da rete")
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, IIf(i = 0, "H", IIf(i = 1, "W", IIf(i = 2, "C", IIf(i = 3, "L", IIf(i = 4, "V", IIf(i = 5, "T", "-")))))))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 3, Valori(i).ToString("N2"))
-                            txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                            txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             r = r + 1
                         Next
                     End If
@@ -1012,9 +1012,9 @@ Partial Public Class Relazione
                     For i As Integer = 0 To 5
                         If Valori(i) = 0 AndAlso i > 1 Then Continue For
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, IIf(i = 0, "H", IIf(i = 1, "W", IIf(i = 2, "C", IIf(i = 3, "L", IIf(i = 4, "V", ""))))))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Valori(i).ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                         r = r + 1
                     Next
 
@@ -1053,9 +1053,9 @@ Partial Public Class Relazione
                     For i As Integer = 0 To 4
                         If Valori(i) = 0 AndAlso i > 1 Then Continue For
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, IIf(i = 0, "H", IIf(i = 1, "W", IIf(i = 2, "C", IIf(i = 3, "L", IIf(i = 4, "V", IIf(i = 5, "T", "-")))))))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Valori(i).ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                         r = r + 1
                     Next
 
@@ -1094,9 +1094,9 @@ Partial Public Class Relazione
                     For i As Integer = 0 To 5
                         If Valori(i) = 0 AndAlso i > 1 Then Continue For
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, IIf(i = 0, "H", IIf(i = 1, "W", IIf(i = 2, "C", IIf(i = 3, "L", IIf(i = 4, "V", IIf(i = 5, "T", "-")))))))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, Valori(i).ToString("N2"))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                         r = r + 1
                     Next
 
@@ -1320,17 +1320,17 @@ Partial Public Class Relazione
                     For jj As Integer = 0 To EtaStr.Count - 1
                         Dim w() As String = EtaStr.Item(jj).Split("|"c)
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table2, currenra, 1, w(0))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table2, currenra, 2, w(1))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Left
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table2, currenra, 3, w(2))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table2, currenra, 4, w(3))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
                         GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table2, currenra, 5, w(4))
-                        txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
+                        txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                         currenra += 1
                     Next
 
