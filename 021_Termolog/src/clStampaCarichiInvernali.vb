@@ -90,7 +90,7 @@ Public Class clStampaCarichiInvernali
 
         For Each file As String In listaFiles
             If IO.File.Exists(file) Then
-                GestoreSyncfusion.AccodaFile(Relazione, file, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(Relazione, file, False)
 
                 ' alla fine di tutto elimino il file appena accodato
                 IO.File.Delete(file)
@@ -101,7 +101,7 @@ Public Class clStampaCarichiInvernali
         ' is returned.
         If Not IsNothing(Relazione) Then
             ' Called once on the merged document, not per chapter.
-            GestoreSyncfusion.ApplicaStile(Relazione)
+            TERMOLOG.Strumenti.GestoreSyncfusion.ApplicaStile(Relazione)
             Relazione.Save(pathRelazioneCaricoInvCap1_2)
             Relazione.Close()
 
@@ -522,7 +522,7 @@ Public Class clStampaCarichiInvernali
         ' that part is dropped without notice.
         For Each file As String In listaDaAccodare
             If IO.File.Exists(file) Then
-                GestoreSyncfusion.AccodaFile(Relazione, file, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(Relazione, file, False)
                 ' alla fine di tutto elimino il file appena accodato
                 IO.File.Delete(file)
             End If
@@ -652,7 +652,7 @@ Public Class clStampaCarichiInvernali
         Relazione = New Syncfusion.DocIO.DLS.WordDocument
         For Each file As String In listaDaAccodare
             If IO.File.Exists(file) Then
-                GestoreSyncfusion.AccodaFile(Relazione, file, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(Relazione, file, False)
                 ' alla fine di tutto elimino il file appena accodato
                 IO.File.Delete(file)
             End If
@@ -800,7 +800,7 @@ Public Class clStampaCarichiInvernali
         Relazione = New Syncfusion.DocIO.DLS.WordDocument
         For Each file As String In listaDaAccodare
             If IO.File.Exists(file) Then
-                GestoreSyncfusion.AccodaFile(Relazione, file, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(Relazione, file, False)
                 ' alla fine di tutto elimino il file appena accodato
                 IO.File.Delete(file)
             End If
@@ -907,7 +907,7 @@ Public Class clStampaCarichiInvernali
         Relazione = New Syncfusion.DocIO.DLS.WordDocument
         For Each file As String In listaDaAccodare
             If IO.File.Exists(file) Then
-                GestoreSyncfusion.AccodaFile(Relazione, file, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(Relazione, file, False)
                 ' alla fine di tutto elimino il file appena accodato
                 IO.File.Delete(file)
             End If

@@ -77,7 +77,7 @@ Public Class clStampaDiagnosiConsip
         'Accodo tutto
         For Each nomefile As String In listaPath
             If IO.File.Exists(nomefile) Then
-                GestoreSyncfusion.AccodaFile(DocDiag, nomefile, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(DocDiag, nomefile, False)
                 ' Each part is deleted once appended, so the fixed temporary names are free for
                 ' the next run.
                 IO.File.Delete(nomefile)
@@ -87,7 +87,7 @@ Public Class clStampaDiagnosiConsip
         'Salvo
         If Not IsNothing(DocDiag) Then
             'Applico lo stile standard
-            GestoreSyncfusion.ApplicaStile(DocDiag)
+            TERMOLOG.Strumenti.GestoreSyncfusion.ApplicaStile(DocDiag)
             'Salvo il documento
             DocDiag.Save(NomeFileStampato)
             'Chiudo il documento

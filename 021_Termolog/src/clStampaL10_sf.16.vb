@@ -121,7 +121,7 @@ Partial Public Class clStampaL10_sf
             '------------------------------------------------
             '------ preparazione dati condensa interstiziale
             '------------------------------------------------
-            For Each e In verifiche.CondensaInterstiziale.ElementiVerificati
+            For Each e As clElementoVerificato In verifiche.CondensaInterstiziale.ElementiVerificati
                 ' Only the first result for each name is kept. The structure tables below look
                 ' results up by Descrizione, so a description must match Nome exactly, or the
                 ' table shows "-".
@@ -301,7 +301,7 @@ Partial Public Class clStampaL10_sf
         dict_serramenti = New Dictionary(Of String, String())
 
         If verifiche IsNot Nothing AndAlso verifiche.Emilia_EtaU.VerificaRichiesta Then
-            For Each e In verifiche.Emilia_EtaU.ElementiVerificati
+            For Each e As clElementoVerificato In verifiche.Emilia_EtaU.ElementiVerificati
                 ' The Tag must hold at least two parts separated by "|", and the first part must
                 ' convert to E_SERVIZIO. Rows are keyed by the second part.
                 Dim servizio As ClGlobal.E_SERVIZIO = CType(e.Tag.Split("|")(0), ClGlobal.E_SERVIZIO)
@@ -384,7 +384,7 @@ Partial Public Class clStampaL10_sf
         dict_serramenti.Clear()
 
         If verifiche IsNot Nothing AndAlso verifiche.Emilia_EtaGn.VerificaRichiesta Then
-            For Each e In verifiche.Emilia_EtaGn.ElementiVerificati
+            For Each e As clElementoVerificato In verifiche.Emilia_EtaGn.ElementiVerificati
                 Dim servizio As ClGlobal.E_SERVIZIO
                 Dim riga_dati As String()
                 ' The electrical-energy element has its own row under the key "El" and uses slots

@@ -552,28 +552,28 @@ Public Class clStampa_Illuminazione_sf
 
         Select Case cosa
             Case E_ILL_ZONA_LOCALE.NESSUNO
-                scriviCella(row, "", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Cosa/locale
+                GestoreSyncfusion.scriviCella(row, "", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Cosa/locale
             Case E_ILL_ZONA_LOCALE.LOCALE
-                scriviCella(row, "Locale", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Cosa/locale
+                GestoreSyncfusion.scriviCella(row, "Locale", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Cosa/locale
             Case E_ILL_ZONA_LOCALE.ZONA
-                scriviCella(row, "Zona", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Cosa/locale
+                GestoreSyncfusion.scriviCella(row, "Zona", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Cosa/locale
         End Select
-        scriviCellaVuota(row, 2)
-        scriviCella(row, "Um", dimensioneFont, 25, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Um
-        scriviCella(row, "GEN", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "FEB", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "MAR", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "APR", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "MAG", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "GIU", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "LUG", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "AGO", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "SET", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "OTT", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "NOV", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCella(row, "DIC", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
-        scriviCellaVuota(row, 2)
-        scriviCella(row, "TOTALI", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCellaVuota(row, 2)
+        GestoreSyncfusion.scriviCella(row, "Um", dimensioneFont, 25, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Um
+        GestoreSyncfusion.scriviCella(row, "GEN", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "FEB", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "MAR", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "APR", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "MAG", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "GIU", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "LUG", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "AGO", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "SET", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "OTT", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "NOV", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCella(row, "DIC", dimensioneFont, 30, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
+        GestoreSyncfusion.scriviCellaVuota(row, 2)
+        GestoreSyncfusion.scriviCella(row, "TOTALI", dimensioneFont, 40, Color.FromArgb(213, 213, 213), DLS.HorizontalAlignment.Center) 'Intestazioni Mese
 
     End Sub
 
@@ -586,19 +586,19 @@ Public Class clStampa_Illuminazione_sf
 
         ' Testo_Riga, Valore and Testo_Um are shared row state filled by the Riga_* method called
         ' just before this one. Calling this alone reprints the previous row.
-        scriviCella(row, Testo_Riga, dimensioneFont, 40, Nothing, DLS.HorizontalAlignment.Left) 'Cosa/locale
-        scriviCellaVuota(row, 2)
-        scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center) 'Um
+        GestoreSyncfusion.scriviCella(row, Testo_Riga, dimensioneFont, 40, Nothing, DLS.HorizontalAlignment.Left) 'Cosa/locale
+        GestoreSyncfusion.scriviCellaVuota(row, 2)
+        GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center) 'Um
 
         Dim i As Integer = 0
         While i <= 11
             Dim MeseCorrente As Integer = i + 5
             ' Valore index 0 is January. N2 uses the current culture's separators.
-            scriviCella(row, Valore(i).ToString("N2"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+            GestoreSyncfusion.scriviCella(row, Valore(i).ToString("N2"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             i += 1
         End While
-        scriviCellaVuota(row, 2)
-        scriviCella(row, ValoreStagionale.ToString("N2"), dimensioneFont, 40, Nothing, DLS.HorizontalAlignment.Right) 'Valori Stagionale
+        GestoreSyncfusion.scriviCellaVuota(row, 2)
+        GestoreSyncfusion.scriviCella(row, ValoreStagionale.ToString("N2"), dimensioneFont, 40, Nothing, DLS.HorizontalAlignment.Right) 'Valori Stagionale
     End Sub
 
     '******** ILLUMINAZIONE ********
@@ -706,7 +706,7 @@ Public Class clStampa_Illuminazione_sf
         row.Height = 8
 
         ' Only a unit header, since transport detail rows carry one value column.
-        scriviCella(row, "Um", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center) 'Um
+        GestoreSyncfusion.scriviCella(row, "Um", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center) 'Um
     End Sub
     Private Sub Riga_Trasporto(cosa As E_RIGA_TABELLA)
         On Error Resume Next
@@ -717,120 +717,120 @@ Public Class clStampa_Illuminazione_sf
 
         Select Case cosa
             Case E_RIGA_TABELLA.Corsa_media
-                scriviCella(row, My.Resources.Corsa_media, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "m", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Corsa_media, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "m", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
                 ' The enum value is the dictionary key, so these rows and CalcolaDatiTrasporto
                 ' must use the same numbering.
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Frazione_bilanciata
-                scriviCella(row, My.Resources.Frazione_bilanciata_della_mass, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "%", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Frazione_bilanciata_della_mass, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "%", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Carico_medio
-                scriviCella(row, My.Resources.Carico_medio_sul_supporto_del_, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Carico_medio_sul_supporto_del_, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Coeff_bilanciamento
-                scriviCella(row, My.Resources.Coefficiente_di_bilanciamento_, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Coefficiente_di_bilanciamento_, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Coeff_recupero_salita
-                scriviCella(row, My.Resources.Coefficiente_di_recupero_energ, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Coefficiente_di_recupero_energ, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Coeff_recupero_disceca
-                scriviCella(row, My.Resources.Coefficiente_di_recupero_energ0, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Coefficiente_di_recupero_energ0, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_medio
-                scriviCella(row, My.Resources.Fabbisogno_per_un_ciclo_con_co, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "mWh", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_per_un_ciclo_con_co, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "mWh", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
                 ' Key 6 holds Wavv.
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Nr_corse
-                scriviCella(row, My.Resources.Numero_medio_di_corse_giornali, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Numero_medio_di_corse_giornali, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_movimento
-                scriviCella(row, My.Resources.Fabbisogno_di_movimento, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_di_movimento, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
                 ' Rows that use Testo_Um show values already multiplied by coeff_Um. The rows
                 ' above use fixed units and are not scaled.
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_apparecchiature
-                scriviCella(row, My.Resources.Fabbisogno_delle_apparecchiatu, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_delle_apparecchiatu, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_illuminazione
-                scriviCella(row, My.Resources.Fabbisogno_per_illuminazione_d, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_per_illuminazione_d, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_energetico
-                scriviCella(row, My.Resources.Fabbisogno_energetico_giornali, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_energetico_giornali, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_attesa
-                scriviCella(row, My.Resources.Fabbisogno_in_condizioni_di_at, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_in_condizioni_di_at, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_avvio
-                scriviCella(row, My.Resources.Fabbisogno_in_condizioni_di_av, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_in_condizioni_di_av, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_bassaV
-                scriviCella(row, My.Resources.Fabbisogno_in_condizioni_di_ba, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_in_condizioni_di_ba, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_noCarico
-                scriviCella(row, My.Resources.Fabbisogno_operativo_senza_car, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_operativo_senza_car, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Fabb_carico
-                scriviCella(row, My.Resources.Fabbisogno_operativo_con_caric, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Fabbisogno_operativo_con_caric, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, Testo_Um, dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Potenza_bassa
-                scriviCella(row, My.Resources.Potenza_più_bassa_per_interpol, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "kW", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Potenza_più_bassa_per_interpol, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "kW", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Potenza_alta
-                scriviCella(row, My.Resources.Potenza_più_alta_per_interpola, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "kW", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Potenza_più_alta_per_interpola, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "kW", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Potenza_noCarico
-                scriviCella(row, My.Resources.Potenza_richiesta_in_condizion, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "kW", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Potenza_richiesta_in_condizion, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "kW", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Altezza_bassa
-                scriviCella(row, My.Resources.Altezza_più_bassa_per_interpol, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "m", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Altezza_più_bassa_per_interpol, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "m", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Altezza_alta
-                scriviCella(row, My.Resources.Altezza_più_alta_per_interpola, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
-                scriviCellaVuota(row, 2)
-                scriviCella(row, "m", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, My.Resources.Altezza_più_alta_per_interpola, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
+                GestoreSyncfusion.scriviCellaVuota(row, 2)
+                GestoreSyncfusion.scriviCella(row, "m", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
         End Select
     End Sub
     Private Sub Riga_Trasporto_FABBISOGNO_TOTALE(ByVal elemento As Archivi.Ascensore)
@@ -1105,13 +1105,13 @@ Public Class clStampa_Illuminazione_sf
         row.HeightType = TableRowHeightType.Exactly
         row.Height = 8
         ' Legend widths are 350 for the heading and 50 + 300 for each key and text pair.
-        scriviCellaLegenda(row, "Legenda", dimensioneFont, 350, Nothing, DLS.HorizontalAlignment.Left)
+        GestoreSyncfusion.scriviCellaLegenda(row, "Legenda", dimensioneFont, 350, Nothing, DLS.HorizontalAlignment.Left)
         For Each elem As KeyValuePair(Of String, String) In dictLegenda
             row = table.AddRow(True, False)
             row.HeightType = TableRowHeightType.Exactly
             row.Height = 8
-            scriviCellaLegenda(row, elem.Key, dimensioneFont, 50, Nothing, DLS.HorizontalAlignment.Left)
-            scriviCellaLegenda(row, elem.Value, dimensioneFont, 300, Nothing, DLS.HorizontalAlignment.Left)
+            GestoreSyncfusion.scriviCellaLegenda(row, elem.Key, dimensioneFont, 50, Nothing, DLS.HorizontalAlignment.Left)
+            GestoreSyncfusion.scriviCellaLegenda(row, elem.Value, dimensioneFont, 300, Nothing, DLS.HorizontalAlignment.Left)
         Next
         rigaVuota()
     End Sub

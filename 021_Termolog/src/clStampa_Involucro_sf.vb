@@ -980,20 +980,20 @@ Public Class clStampa_Involucro_sf
 
 
     Private Sub aggiungiTitoloVerde(ByVal titolo As String)
-        GestoreSyncfusion.aggiungiTitoloVerde(table, titolo)
+        TERMOLOG.Strumenti.GestoreSyncfusion.aggiungiTitoloVerde(table, titolo)
     End Sub
 
 
     Private Sub TitoloTabella(ByVal Titolo As String)
-        GestoreSyncfusion.titoloTabella(table, Titolo)
+        TERMOLOG.Strumenti.GestoreSyncfusion.titoloTabella(table, Titolo)
     End Sub
 
     Private Sub rigaVuotaPiccola()
-        GestoreSyncfusion.rigaVuotaPiccola(table)
+        TERMOLOG.Strumenti.GestoreSyncfusion.rigaVuotaPiccola(table)
     End Sub
 
     Private Sub rigaVuota()
-        GestoreSyncfusion.rigaVuota(table)
+        TERMOLOG.Strumenti.GestoreSyncfusion.rigaVuota(table)
     End Sub
 
 

@@ -57,8 +57,8 @@ Partial Public Class ctrMotoreOrario_Calcolo
     ''' <summary>
     ''' In VB the bound 11 is the upper index, so each array holds 12 values, indexed 0 to 11.
     ''' </summary>
-    Dim QH_nd(11) As Double
-    Dim QC_nd(11) As Double
+    Friend QH_nd(11) As Double
+    Friend QC_nd(11) As Double
 
     Dim IgnoraEventiMotore As Boolean = False
 #End Region

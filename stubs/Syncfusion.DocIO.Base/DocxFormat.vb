@@ -323,6 +323,13 @@ Namespace Syncfusion.DocIO.DLS
 
         Private Shared Function WriteTable(t As WTable, doc As WordDocument) As W.Table
             Dim xt As New W.Table(New W.TableProperties(New W.TableLayout With {.Type = W.TableLayoutValues.Fixed}))
+            Dim tm = t.TableFormat.Paddings
+            If tm.Left >= 0 OrElse tm.Right >= 0 Then
+                Dim dm As New W.TableCellMarginDefault()
+                If tm.Left >= 0 Then dm.Append(New W.TableCellLeftMargin With {.Width = CShort(tm.Left * 20), .Type = W.TableWidthValues.Dxa})
+                If tm.Right >= 0 Then dm.Append(New W.TableCellRightMargin With {.Width = CShort(tm.Right * 20), .Type = W.TableWidthValues.Dxa})
+                xt.GetFirstChild(Of W.TableProperties)().Append(dm)
+            End If
             Dim grid As New W.TableGrid()
             Dim first = t.Rows.FirstOrDefault()
             If first IsNot Nothing Then

@@ -4,5 +4,6 @@ Namespace Syncfusion.DocIO.DLS
         Inherits IEntity
         ReadOnly Property Rows As List(Of WTableRow)
         Function AddRow(isCopyFormat As Boolean, autoPopulateCells As Boolean) As WTableRow
+        ReadOnly Property TableFormat As RowFormat
     End Interface
 End Namespace

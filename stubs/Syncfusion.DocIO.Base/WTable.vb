@@ -51,5 +51,8 @@ Namespace Syncfusion.DocIO.DLS
             Next
             Return t
         End Function
+
+        ''' <summary>The table's format (default cell margins).</summary>
+        Public ReadOnly Property TableFormat As New RowFormat() Implements IWTable.TableFormat
     End Class
 End Namespace

@@ -79,7 +79,7 @@ Partial Public Class Relazione
 
                     ' Units are the outer loop and months the inner one; each unit's twelve values
                     ' are added before moving to the next unit.
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 ' Each monthly value is divided by 3.6 before it is added. A unit
@@ -99,11 +99,11 @@ Partial Public Class Relazione
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                         End Select
                     Next
 
@@ -111,11 +111,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                         End Select
                     Next
 
@@ -123,11 +123,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
                         End Select
                     Next
 
@@ -136,11 +136,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                         End Select
                     Next
 
@@ -149,11 +149,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                         End Select
                     Next
 
@@ -161,11 +161,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                         End Select
                     Next
 
@@ -174,11 +174,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
                         End Select
                     Next
 
@@ -186,11 +186,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                         End Select
                     Next
 
@@ -199,11 +199,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                         End Select
                     Next
 
@@ -212,11 +212,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                         End Select
                     Next
 
@@ -225,11 +225,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
                         End Select
                     Next
 
@@ -240,11 +240,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
                         End Select
                     Next
 
@@ -255,11 +255,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
                         End Select
                     Next
 
@@ -267,11 +267,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
                         End Select
                     Next
 
@@ -281,11 +281,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
                         End Select
                     Next
 
@@ -295,11 +295,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
                         End Select
                     Next
 
@@ -314,7 +314,7 @@ Partial Public Class Relazione
                 ' Only this branch has transport (Img) cases, read from the unit's T results.
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
@@ -334,7 +334,7 @@ Partial Public Class Relazione
                 ' conversion. Only grid electricity is divided by 3.6.
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -351,7 +351,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -367,7 +367,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -385,7 +385,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -402,7 +402,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -418,7 +418,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
@@ -434,7 +434,7 @@ Partial Public Class Relazione
 
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
@@ -448,7 +448,7 @@ Partial Public Class Relazione
                     Next
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
@@ -464,7 +464,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
@@ -480,7 +480,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
@@ -496,7 +496,7 @@ Partial Public Class Relazione
                 ' Heat pump production adds up Qos_POMPE over all units, month by month.
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -515,7 +515,7 @@ Partial Public Class Relazione
                 ' the same total.
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Q_sol_out(i)
@@ -532,7 +532,7 @@ Partial Public Class Relazione
                 ' independently of one another.
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -549,7 +549,7 @@ Partial Public Class Relazione
 
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -565,7 +565,7 @@ Partial Public Class Relazione
                     Next
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -596,7 +596,7 @@ Partial Public Class Relazione
 
                         ' The two sums for month i only ever use index i, so each month's ratio
                         ' depends on that month's data alone.
-                        For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                        For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : fabbisogno(i) += UI.out_UnitaCalcoloH_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : fabbisogno(i) += UI.out_UnitaCalcoloW_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
