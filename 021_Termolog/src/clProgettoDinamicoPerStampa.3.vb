@@ -389,7 +389,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
             For Each sTf11 As ApplicationField In TX.ApplicationFields
                 ' Both sides are upper-cased, so the field name matches regardless of case.
-                Dim s11 As String = sTf11.Parameters.Item(0).ToUpper
+                Dim s11 As String = sTf11.Parameters(0).ToUpper
 
                 If s11 = "graficoTIntAria".ToUpper Then 'GraficoTIntAria
                     Dim percorsoGraficoRis As String = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_DIAGRAMMA_ORARIO_ta.png")

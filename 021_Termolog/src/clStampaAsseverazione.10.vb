@@ -174,7 +174,7 @@ Partial Public Class clStampaAsseverazione
 
         ' gb_Strutture is read with indexes starting at 1, up to gb_numStrutture.
         For k As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numStrutture
-            Dim p_strt_proprieta As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.gb_Strutture.Item(k)
+            Dim p_strt_proprieta As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.gb_Strutture(k)
 
             If (p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PLD) Then
                 Dim strt As New Archivi.Elementi.Opaca

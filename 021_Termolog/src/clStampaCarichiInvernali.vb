@@ -61,7 +61,7 @@ Public Class clStampaCarichiInvernali
         ' chapter leaves a gap instead of stopping the report.
         On Error Resume Next
 
-        Dim pathRelazioneCaricoInvCap1_2 As String = Programma.NomeProgressivo(foldertemp, "Calcolo di progetto.doc")
+        Dim pathRelazioneCaricoInvCap1_2 As String = TERMOLOG.Strumenti.Programma.NomeProgressivo(foldertemp, "Calcolo di progetto.doc")
         Dim Relazione As Syncfusion.DocIO.DLS.WordDocument = Nothing
 
         Dim listaFiles As New List(Of String)
@@ -110,13 +110,13 @@ Public Class clStampaCarichiInvernali
             ' is loaded.
             Relazione_tx.CreateControl()
 
-            GestoreTxtControl.CaricaFile(Relazione_tx, pathRelazioneCaricoInvCap1_2, True)
+            TERMOLOG.Strumenti.GestoreTxtControl.CaricaFile(Relazione_tx, pathRelazioneCaricoInvCap1_2, True)
             ' Page numbers are added after all chapters are merged, so the numbering runs across
             ' the whole report. The result is saved back over the same path.
-            GestoreTxtControl.aggiungiNumeroDiPagina(Relazione_tx)
+            TERMOLOG.Strumenti.GestoreTxtControl.aggiungiNumeroDiPagina(Relazione_tx)
 
             ' come ultima cosa salvo le modifiche
-            GestoreTxtControl.SalvaFile(Relazione_tx, pathRelazioneCaricoInvCap1_2)
+            TERMOLOG.Strumenti.GestoreTxtControl.SalvaFile(Relazione_tx, pathRelazioneCaricoInvCap1_2)
 
             Relazione_tx.Dispose()
 
@@ -136,7 +136,7 @@ Public Class clStampaCarichiInvernali
         Dim listaDaAccodare As New List(Of String)
 
         Dim pathSegnaposti As String = IO.Path.Combine(foldertemp, "CarichiInvernali12831_1_2.doc")
-        Dim pathDoc As String = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap1_2.doc")
+        Dim pathDoc As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap1_2.doc")
 
         ' The template is copied into the temp folder, and only the copy is merged and saved, so
         ' the template stays unchanged. An existing copy is overwritten.
@@ -278,7 +278,7 @@ Public Class clStampaCarichiInvernali
         For Each UI As Archivi.Edificio.UnitàImmobiliare In p_ed.UnitàImmobiliari
             ' The unit GUID in the file name keeps the temporary files of different units apart.
             pathSegnaposti = IO.Path.Combine(foldertemp, "CarichiInvernali12831_1_2_UI_" & UI.GUID & ".doc")
-            pathDoc = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap2_Zona.doc")
+            pathDoc = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap2_Zona.doc")
 
             IO.File.Copy(pathDoc, pathSegnaposti, True)
 
@@ -394,7 +394,7 @@ Public Class clStampaCarichiInvernali
 
                 '=====================================================================CARICHI PER LOCALE
                 pathSegnaposti = IO.Path.Combine(foldertemp, "CarichiInvernali12831_1_2_" & ZR.GUID & ".doc")
-                pathDoc = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap2_Locale.doc")
+                pathDoc = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap2_Locale.doc")
 
                 IO.File.Copy(pathDoc, pathSegnaposti, True)
 
@@ -434,7 +434,7 @@ Public Class clStampaCarichiInvernali
                 nomefile = IO.Path.Combine(foldertemp, "CHART_FABBISOGNO_INVERNALE_" & ZR.GUID & ".png")
                 Dim immagineGrafico As Image = Nothing
                 If IO.File.Exists(nomefile) Then
-                    immagineGrafico = Immagini.Ridimensiona(Immagini.CaricaImmagine(nomefile), 600)
+                    immagineGrafico = TERMOLOG.Strumenti.Immagini.Ridimensiona(TERMOLOG.Strumenti.Immagini.CaricaImmagine(nomefile), 600)
                 End If
 
 
@@ -514,7 +514,7 @@ Public Class clStampaCarichiInvernali
 
         ' Runs after every zone document has embedded its chart, so a later report cannot reuse
         ' these images.
-        Programma.EliminaFiles("CHART_FABBISOGNO_INVERNALE_*.png", foldertemp)
+        TERMOLOG.Strumenti.Programma.EliminaFiles("CHART_FABBISOGNO_INVERNALE_*.png", foldertemp)
 
         Dim pathRelazioneCaricoInvCap1_2 As String = IO.Path.Combine(foldertemp, "RelCaricoInvCap1_2.doc")
         Relazione = New Syncfusion.DocIO.DLS.WordDocument
@@ -542,7 +542,7 @@ Public Class clStampaCarichiInvernali
         On Error Resume Next
         Dim listaDaAccodare As New List(Of String)
 
-        Dim pathDoc As String = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap3.doc")
+        Dim pathDoc As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap3.doc")
         ' The fixed chapter introduction goes first, ahead of the per-room documents.
         listaDaAccodare.Add(pathDoc)
 
@@ -557,7 +557,7 @@ Public Class clStampaCarichiInvernali
                     ' One document per room, named by the room GUID so the parts do not overwrite
                     ' each other.
                     pathSegnaposti = IO.Path.Combine(foldertemp, "CarichiInvernali12831_3_" & loc.GUID & ".doc")
-                    pathDoc = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap3_Dispersioni.doc")
+                    pathDoc = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap3_Dispersioni.doc")
 
                     IO.File.Copy(pathDoc, pathSegnaposti, True)
 
@@ -672,7 +672,7 @@ Public Class clStampaCarichiInvernali
         On Error Resume Next
         Dim listaDaAccodare As New List(Of String)
 
-        Dim pathDoc As String = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap4.doc")
+        Dim pathDoc As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap4.doc")
         listaDaAccodare.Add(pathDoc)
 
 
@@ -684,7 +684,7 @@ Public Class clStampaCarichiInvernali
                 If ZR.GUID_UI <> UI.GUID Then Continue For
 
                 pathSegnaposti = IO.Path.Combine(foldertemp, "CarichiInvernali12831_4_" & ZR.GUID & ".doc")
-                pathDoc = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap4_Ventilazione.doc")
+                pathDoc = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap4_Ventilazione.doc")
 
                 IO.File.Copy(pathDoc, pathSegnaposti, True)
 
@@ -821,7 +821,7 @@ Public Class clStampaCarichiInvernali
         On Error Resume Next
         Dim listaDaAccodare As New List(Of String)
 
-        Dim pathDoc As String = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap5.doc")
+        Dim pathDoc As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap5.doc")
         listaDaAccodare.Add(pathDoc)
 
         Dim Relazione As Syncfusion.DocIO.DLS.WordDocument
@@ -832,7 +832,7 @@ Public Class clStampaCarichiInvernali
         For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In IstanzaProgetto.ZoneRiscaldate
 
             pathSegnaposti = IO.Path.Combine(foldertemp, "CarichiInvernali12831_5_" & ZR.GUID & ".doc")
-            pathDoc = IO.Path.Combine(Programma.Folder_Templates(), "Relazione_CInvernale_Cap5_RipresaLocale.doc")
+            pathDoc = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_CInvernale_Cap5_RipresaLocale.doc")
 
             IO.File.Copy(pathDoc, pathSegnaposti, True)
 
@@ -1014,7 +1014,7 @@ Public Class clStampaCarichiInvernali
 
         ' Removes charts left by an earlier run first. Otherwise the File.Exists check in
         ' stampaCapitolo1_2 could pick up an old image for a zone whose chart fails this time.
-        Programma.EliminaFiles("CHART_FABBISOGNO_INVERNALE_*.png", foldertemp)
+        TERMOLOG.Strumenti.Programma.EliminaFiles("CHART_FABBISOGNO_INVERNALE_*.png", foldertemp)
 
         For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In IstanzaProgetto.ZoneRiscaldate
             ' The lambda captures this iteration's ZR, so each thread draws a different zone.

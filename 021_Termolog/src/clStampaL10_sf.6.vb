@@ -450,10 +450,10 @@ Partial Public Class clStampaL10_sf
             Select Case PompaC.categoria
 
                 Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.clGeneratore_PompaCalore
-                    EER_100 = PompaC.RAFF_EER.Item(0)
-                    EER_75 = PompaC.RAFF_EER.Item(1)
-                    EER_50 = PompaC.RAFF_EER.Item(2)
-                    EER_25 = PompaC.RAFF_EER.Item(3)
+                    EER_100 = PompaC.RAFF_EER(0)
+                    EER_75 = PompaC.RAFF_EER(1)
+                    EER_50 = PompaC.RAFF_EER(2)
+                    EER_25 = PompaC.RAFF_EER(3)
 
                 Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.clGeneratore_PompaCalore_Ass_Multiuso
                     EER_100 = "-"

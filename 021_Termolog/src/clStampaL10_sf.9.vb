@@ -222,7 +222,7 @@ Partial Public Class clStampaL10_sf
                     For Each UI_J In salvataggio.UnitàImmobiliari
                         ' Units outside the calculation are skipped, except the entry whose GUID
                         ' is the building GUID.
-                        If Not UI_Calcolate(UI_J.GUID) AndAlso Not UI_J.GUID = p_ed.GUID Then Continue For
+                        If Not Me(UI_J.GUID) AndAlso Not UI_J.GUID = p_ed.GUID Then Continue For
                         ' Numerator: per month and per service (H, W, C, L, V, T), electricity
                         ' covered by PV and by CG plus the excess of each. Denominator: covered by
                         ' PV, covered by CG and the part CG leaves uncovered. Only units included
@@ -1169,7 +1169,7 @@ Partial Public Class clStampaL10_sf
                         If index = 1 Then
                             'fotovoltaici
                             For Each UI_J In salvataggio.UnitàImmobiliari
-                                If UI_Calcolate(UI_J.GUID) = False Then Continue For
+                                If Me(UI_J.GUID) = False Then Continue For
                                 For indMese As Short = 0 To 11
                                     ' These values are already divided by 3.6, so the rows at the
                                     ' end are printed without further conversion.
@@ -1200,7 +1200,7 @@ Partial Public Class clStampaL10_sf
                         ' results are printed.
                         Dim aIndComputo As Integer = 0
                         For aind As Integer = 0 To p_ed.UnitàImmobiliari.Count - 1
-                            If UI_Calcolate(p_ed.UnitàImmobiliari(aind).GUID) = False Then Continue For
+                            If Me(p_ed.UnitàImmobiliari(aind).GUID) = False Then Continue For
                             If UI.GUID = p_ed.UnitàImmobiliari(aind).GUID Then
                                 aIndComputo = aind
                             End If
@@ -1473,7 +1473,7 @@ Partial Public Class clStampaL10_sf
                 System.Array.Clear(col_ext_toUsa, 0, col_ext_toUsa.Length)
                 If p_ed.CENTRALIZZATO_Riscaldamento Then
                     For Each UI_J In salvataggio.UnitàImmobiliari
-                        If UI_Calcolate(UI_J.GUID) = False Then Continue For
+                        If Me(UI_J.GUID) = False Then Continue For
                         ' Seasonal PV excess per service, summed over calculated units for
                         ' centralized heating. It is divided by 3.6 when printed.
                         col_ext_toUsa(0) += UI_J.outPhv_H_2013.Qel_EccedenzaDaPhv_Stagionale
@@ -1489,7 +1489,7 @@ Partial Public Class clStampaL10_sf
                     ' back to 0 when UI is not matched.
                     Dim aIndComputo As Integer = 0
                     For aind As Integer = 0 To p_ed.UnitàImmobiliari.Count - 1
-                        If UI_Calcolate(p_ed.UnitàImmobiliari(aind).GUID) = False Then Continue For
+                        If Me(p_ed.UnitàImmobiliari(aind).GUID) = False Then Continue For
                         If UI.GUID = p_ed.UnitàImmobiliari(aind).GUID Then
                             aIndComputo = aind
                         End If

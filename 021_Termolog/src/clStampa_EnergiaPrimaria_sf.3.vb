@@ -74,18 +74,18 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
             Case E_TABELLA.Ep_totale
                 Testo_Riga = My.Resources.Ep_totale
         End Select
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, SERVIZIO_H, DatiCombustibili)
-        Tabella_Riga_PerServizio(SERVIZIO_H, "")
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.H, DatiCombustibili)
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.H, "")
         ' Clears the label after the heating row, so the carrier name appears only on the first
         ' row of the table.
         Testo_Riga = ""
-        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, SERVIZIO_W, DatiCombustibili)
-        Tabella_Riga_PerServizio(SERVIZIO_W, "")
+        SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.W, DatiCombustibili)
+        Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.W, "")
         ' Cooling, and below it lighting, ventilation and transport, are left out when the
         ' building has no such system.
         If Not progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-            SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, SERVIZIO_C, DatiCombustibili)
-            Tabella_Riga_PerServizio(SERVIZIO_C, "")
+            SettaValoreOutput_PerServizio(DettagliImpianto, coeff_Um, Valore, qualeTabella, Archivi.clDati.E_SINGOLO_SERVIZIO.C, DatiCombustibili)
+            Tabella_Riga_PerServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.C, "")
         End If
 
         'LOMBARDIA
@@ -169,11 +169,11 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
         ' skipped, leaving Valore at zero.
         Dim OUT As clGeneratore_Calcolo_2013_OUTPUT_PerServizio = Nothing
         Select Case singoloServizio
-            Case SERVIZIO_H
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                 OUT = gen_CALCOLO.outH
-            Case SERVIZIO_W
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                 OUT = gen_CALCOLO.outW
-            Case SERVIZIO_C
+            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 OUT = gen_CALCOLO.outC
         End Select
         Select Case qualeTabella
@@ -240,9 +240,9 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
 
                     For i As Short = 0 To 11
                         Select Case singoloServizio
-                            Case SERVIZIO_H
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 valore(i) += zona.outINV.risultatiH.QH_nd(i) * coeff_Um
-                            Case SERVIZIO_W
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 ' The monthly series is used only for the hourly calculation when
                                 ' the zone has a specified need. It is scaled by 3.6 as well as
                                 ' coeff_Um, which the annual branch does not do.
@@ -255,7 +255,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                                     ' for January and 280 for February, before coeff_Um.
                                     valore(i) += zona.outINV.Qhw_2013 / 365 * DateTime.DaysInMonth(2010, i + 1) * coeff_Um
                                 End If
-                            Case SERVIZIO_C
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 valore(i) += zona.outINV.risultatiC.QC_nd(i) * coeff_Um
                             ' Lighting, ventilation and transport have no envelope need, so they
                             ' add nothing and their rows stay zero.
@@ -274,15 +274,15 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
                     areaRif += ClGlobal.prog.IstanzaProprieta.Zone(zona.Id).SUtile
                     For i As Short = 0 To 11
                         Select Case singoloServizio
-                            Case SERVIZIO_H
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.H
                                 valore(i) += zona.outINV.risultatiH.QH_nd(i) * coeff_Um
-                            Case SERVIZIO_W
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
                                 If CalcoloOrario AndAlso zona.QwSpecificato Then
                                     valore(i) += zona.Qwnd_mensile(i) * coeff_Um * 3.6
                                 Else
                                     valore(i) += zona.outINV.Qhw_2013 / 365 * DateTime.DaysInMonth(2010, i + 1) * coeff_Um
                                 End If
-                            Case SERVIZIO_C
+                            Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                                 valore(i) += zona.outINV.risultatiC.QC_nd(i) * coeff_Um
                             Case 3I
                             Case 4I

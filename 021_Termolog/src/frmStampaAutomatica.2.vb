@@ -464,7 +464,7 @@ Partial Public Class FrmStampaAutomatica
                     dImposizioniFromEd = CtrStampaAutomatica1.Dictionaryim(p_ed.UnitàImmobiliari(0).Nome)
                     Stampa_Datigenerali(p_ed.UnitàImmobiliari(0), dFromEd, dImposizioniFromEd, 0, 0)
 
-                    GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, "init_relazione.doc"))
+                    Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, "init_relazione.doc"))
                     ListadiFile_Relazione.Add(IO.Path.Combine(p_folderTemp, "init_relazione.doc"))
 
                 End If
@@ -493,7 +493,7 @@ Partial Public Class FrmStampaAutomatica
                     p_ed.SolariFotovoltaici.PHVpotenzaEffettiva_PHVsLorda_PHVfabbisognoAnnuo(PHVpotenzaEff, PHVlordo, PHV_fabb, False, p_ed.UnitàImmobiliari(Iui).GUID, False, p_folderTemp)
                     Stampa_Datigenerali(p_ed.UnitàImmobiliari(Iui), dFromEd, dImposizioniFromEd, PHVpotenzaEff, PHVlordo)
 
-                    GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, p_ed.UnitàImmobiliari(Iui).GUID & "_relazione.doc"))
+                    Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, p_ed.UnitàImmobiliari(Iui).GUID & "_relazione.doc"))
                     ListadiFile_Relazione.Add(IO.Path.Combine(p_folderTemp, p_ed.UnitàImmobiliari(Iui).GUID & "_relazione.doc"))
                 Next
 
@@ -523,7 +523,7 @@ Partial Public Class FrmStampaAutomatica
                 dImposizioniFromEd = CtrStampaAutomatica1.Dictionaryim(p_ed.UnitàImmobiliari(0).Nome)
                 Stampa_Datigenerali(p_ed.UnitàImmobiliari(0), dFromEd, dImposizioniFromEd, 0, 0)
 
-                GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, "finale_relazione.doc"))
+                Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, "finale_relazione.doc"))
                 ListadiFile_Relazione.Add(IO.Path.Combine(p_folderTemp, "finale_relazione.doc"))
 
                 CaricaListaDocsNelTxt(txText, ListadiFile_Relazione)
@@ -606,7 +606,7 @@ Partial Public Class FrmStampaAutomatica
             txt1.CreateControl()
             Strumenti.GestoreTxtControl.CaricaFile(txt1, nomeFileoutput)
             aggiungiNumeroDiPagina(txt1)
-            GestoreTxtControl.SalvaFile(txt1, nomeFileoutput)
+            Strumenti.GestoreTxtControl.SalvaFile(txt1, nomeFileoutput)
             txt1.Dispose()
         Else
             aggiungiNumeroDiPagina(txText)
@@ -615,7 +615,7 @@ Partial Public Class FrmStampaAutomatica
             ' SalvaFile. Any earlier error skipped under On Error Resume Next would otherwise be
             ' reported as a save failure.
             Err.Clear()
-            GestoreTxtControl.SalvaFile(txText, nomeFileoutput)
+            Strumenti.GestoreTxtControl.SalvaFile(txText, nomeFileoutput)
             If Err.Description <> "" Then
                 Strumenti.LogWriter.Log.WriteMessage(Err.Description, TraceEventType.Error)
                 If Strumenti.GestoreTxtControl.ErroreSalvataggio(Err.Description) Then
@@ -627,7 +627,7 @@ Partial Public Class FrmStampaAutomatica
                         If IO.File.Exists(nomeFileoutput) Then
                             IO.File.Delete(nomeFileoutput)
                         End If
-                        GestoreTxtControl.SalvaFile(txText, nomeFileoutput)
+                        Strumenti.GestoreTxtControl.SalvaFile(txText, nomeFileoutput)
                     End If
                 End If
             End If

@@ -154,7 +154,7 @@ Public Class GestoreTxtControl
     ''' <summary>
     ''' Inserts at the end of the text. A page break follows unless this is the last file.
     ''' </summary>
-    Public Shared Sub AccodaFile(ByVal txText As TextControl, ByVal nomeFile As String, ByVal ultimoFile As Boolean)
+    Public Shared Sub AccodaFile(ByVal txText As TextControl, ByVal nomeFile As String, Optional ByVal ultimoFile As Boolean = False)
         'Metto il file nella posizione finale
         On Error Resume Next
 

@@ -229,7 +229,7 @@ Partial Public Class Relazione
                         Dim row As Integer = 1
                         ' Each entry other than "-" must contain a "|" separating its two cells.
                         ' "-" entries are skipped.
-                        Dim ListaTestiCorretti() As String = GestoreTxtControl.StringForTabelle(testi10.Testo_DIS)
+                        Dim ListaTestiCorretti() As String = TERMOLOG.Strumenti.GestoreTxtControl.StringForTabelle(testi10.Testo_DIS)
 
                         ' col is passed where the other tables pass the row index. It starts at 2
                         ' and advances only on written entries, so skipped entries leave no empty

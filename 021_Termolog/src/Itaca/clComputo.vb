@@ -147,10 +147,10 @@ Partial Public Class clComputo
         Get
             Dim retVal As New List(Of clVoce)
             If Dizionario_Opache IsNot Nothing AndAlso Dizionario_Opache.Count > 0 Then
-                retVal.AddRange(Dizionario_Opache.Values.Where(Function(v) v.Cam_categoria = categoria))
+                retVal.AddRange(Dizionario_Opache.Values.Where(Function(v) v.Categoria = categoria))
             End If
             If Dizionario_Telai IsNot Nothing AndAlso Dizionario_Telai.Count > 0 Then
-                retVal.AddRange(Dizionario_Telai.Values.Where(Function(v) v.Cam_categoria = categoria))
+                retVal.AddRange(Dizionario_Telai.Values.Where(Function(v) v.Categoria = categoria))
             End If
             Return retVal
         End Get
@@ -204,10 +204,10 @@ Partial Public Class clComputo
         If Dizionario_Telai Is Nothing Then _Dizionario_Telai = New Dictionary(Of Integer, clVoce)
 
         If Dizionario_Categorie Is Nothing Then _Dizionario_Categorie = New SortedDictionary(Of CATEGORIA_CAM, clVoce)
-        If DizionarioDB_Opache Is Nothing Then DizionarioDB_Opache = New SortedDictionary(Of Integer, Elementi.Opaca)
-        If DizionarioDB_Finestre Is Nothing Then DizionarioDB_Finestre = New Dictionary(Of Integer, Elementi.Finestra)
-        If DizionarioDB_Pavimento Is Nothing Then DizionarioDB_Pavimento = New Dictionary(Of Integer, Elementi.Pavimento)
-        If DizionarioDB_Precalcolate Is Nothing Then DizionarioDB_Precalcolate = New Dictionary(Of Integer, Elementi.Precalcolata)
+        If DizionarioDB_Opache Is Nothing Then DizionarioDB_Opache = New SortedDictionary(Of Integer, Archivi.Elementi.Opaca)
+        If DizionarioDB_Finestre Is Nothing Then DizionarioDB_Finestre = New Dictionary(Of Integer, Archivi.Elementi.Finestra)
+        If DizionarioDB_Pavimento Is Nothing Then DizionarioDB_Pavimento = New Dictionary(Of Integer, Archivi.Elementi.Pavimento)
+        If DizionarioDB_Precalcolate Is Nothing Then DizionarioDB_Precalcolate = New Dictionary(Of Integer, Archivi.Elementi.Precalcolata)
         If Dizionario_Strutture Is Nothing Then _Dizionario_Strutture = New Dictionary(Of String, clNumQta)
         ' The connection is opened only here, when no dispersion collection was given to the
         ' constructor; otherwise cnn is left as it is.
@@ -234,12 +234,12 @@ Partial Public Class clComputo
         ' id, so the same id is never read again for this instance, and if an error hits the
         ' ToLower lines, Tipo and disposizione keep whatever the caller passed in.
         On Error Resume Next
-        Dim retVal As Elementi.Opaca
+        Dim retVal As Archivi.Elementi.Opaca
         'se la strutturale opaca dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBopache sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
         If DizionarioDB_Opache.ContainsKey(id) Then
             retVal = DizionarioDB_Opache.Item(id)
         Else
-            retVal = New Elementi.Opaca(Nothing, Archivi.ClGlobal.folderTemp)
+            retVal = New Archivi.Elementi.Opaca(Nothing, Archivi.ClGlobal.folderTemp)
             retVal.RetrieveFromId(nomeDB, id, False, cnn)
             DizionarioDB_Opache.Add(id, retVal)
         End If
@@ -255,10 +255,10 @@ Partial Public Class clComputo
     ''' </summary>
     Private Function IncorporaOpaca(nome As String, ByRef Tipo As String, ByRef disposizione As String) As Archivi.Elementi.Opaca
         On Error Resume Next
-        Dim retVal As Elementi.Opaca = Nothing
+        Dim retVal As Archivi.Elementi.Opaca = Nothing
         ' This is a linear scan of the cache that stops at the first element with the same Nome,
         ' so if two cached elements share a name, the one met first in id order wins.
-        For Each o As Elementi.Opaca In DizionarioDB_Opache.Values
+        For Each o As Archivi.Elementi.Opaca In DizionarioDB_Opache.Values
             If o.Nome = nome Then
                 retVal = o
                 Exit For
@@ -266,7 +266,7 @@ Partial Public Class clComputo
         Next
         'se la strutturale opaca dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBopache sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
         If retVal Is Nothing Then
-            retVal = New Elementi.Opaca(Nothing, Archivi.ClGlobal.folderTemp)
+            retVal = New Archivi.Elementi.Opaca(Nothing, Archivi.ClGlobal.folderTemp)
             retVal.RetrieveFromDescrizione(nomeDB, nome, False, cnn)
             ' The key is the Id read from the database, not the name. If that Id is already
             ' cached, Add raises an error that On Error Resume Next swallows, and the new object
@@ -283,12 +283,12 @@ Partial Public Class clComputo
     ''' </summary>
     Private Function IncorporaPrecalcolata(id As Integer, ByRef Tipo As String, ByRef disposizione As String) As Archivi.Elementi.Precalcolata
         On Error Resume Next
-        Dim retVal As Elementi.Precalcolata
+        Dim retVal As Archivi.Elementi.Precalcolata
         'se l'opaca dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBprecalcolate sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
         If DizionarioDB_Precalcolate.ContainsKey(id) Then
             retVal = DizionarioDB_Precalcolate.Item(id)
         Else
-            retVal = New Elementi.Precalcolata(Nothing, Archivi.ClGlobal.folderTemp)
+            retVal = New Archivi.Elementi.Precalcolata(Nothing, Archivi.ClGlobal.folderTemp)
             retVal.RetrieveFromId(nomeDB, id, cnn)
             DizionarioDB_Precalcolate.Add(id, retVal)
         End If
@@ -303,13 +303,13 @@ Partial Public Class clComputo
     ''' </summary>
     Private Function IncorporaFinestra(id As Integer) As Archivi.Elementi.Finestra
         On Error Resume Next
-        Dim retVal As Elementi.Finestra
+        Dim retVal As Archivi.Elementi.Finestra
         'se la finestra dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBfinestre sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
         If DizionarioDB_Finestre.ContainsKey(id) Then
             retVal = DizionarioDB_Finestre.Item(id)
         Else
             ' Unlike the other element types, a window also receives nomeDB in its constructor.
-            retVal = New Elementi.Finestra(nomeDB, Nothing, ClGlobal.folderTemp)
+            retVal = New Archivi.Elementi.Finestra(nomeDB, Nothing, ClGlobal.folderTemp)
             retVal.RetrieveFromId(nomeDB, id, cnn)
             DizionarioDB_Finestre.Add(id, retVal)
         End If
@@ -320,11 +320,11 @@ Partial Public Class clComputo
     ''' </summary>
     Private Function IncorporaPavimento(id As Integer) As Archivi.Elementi.Pavimento
         On Error Resume Next
-        Dim retVal As Elementi.Pavimento
+        Dim retVal As Archivi.Elementi.Pavimento
         If DizionarioDB_Pavimento.ContainsKey(id) Then
             retVal = DizionarioDB_Pavimento.Item(id)
         Else
-            retVal = New Elementi.Pavimento(Nothing, ClGlobal.folderTemp)
+            retVal = New Archivi.Elementi.Pavimento(Nothing, ClGlobal.folderTemp)
             ' A floor is read through the connection only, without nomeDB.
             retVal.RetrieveFromId(id, cnn)
             DizionarioDB_Pavimento.Add(id, retVal)
