@@ -634,13 +634,13 @@ Partial Public Class clStampaInterventoSuperbonus
                 If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE Then
                     Dim CenVecchia As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire)
                     ' Each plant's generators are loaded before generatori_XML is read below.
-                    CenVecchia.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    CenVecchia.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
                     ' A substitution whose old plant serves neither heating nor DHW is left out of
                     ' this section. The interventi(9) section lists it when the old plant serves
                     ' cooling, so a plant serving both appears in both sections.
                     If CenVecchia.Serve_H = False AndAlso CenVecchia.Serve_W = False Then Continue For
                     Dim CenNuova As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
-                    CenNuova.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    CenNuova.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
 
                     dst_SOSTITUZIONI.Tables("gen_risc").Rows.Add(sost.TestoSostituzione, sost.CostoIntervento.CostoUnitario.ToString("N2"), sost.CostoIntervento.CostoAggiuntivo.ToString("N2"), sost.CostoOutput.ToString("N2"), CStr(indice).ToUpper)
                     'RIGHE DEI GENERATORI DELLA VECCHIA CENTRALE
@@ -926,10 +926,10 @@ Partial Public Class clStampaInterventoSuperbonus
                 ' qualifying substitution, and no letter links them.
                 If sost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.GENERATORE Then
                     Dim CenVecchia As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleDaSostuire)
-                    CenVecchia.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    CenVecchia.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
                     If Not CenVecchia.Serve_C Then Continue For
                     Dim CenNuova As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
-                    CenNuova.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    CenNuova.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
 
                     'aggiungo la sostituzione
                     ds = New DataSet

@@ -62,7 +62,7 @@ Partial Public Class FrmStampaAutomatica
                     ''' riepilogo per zona
                     ''''''''''''''''''''''''''''''''''''''''''''''''''
 
-                    For Each tf As TextField In txText.ApplicationFields
+                    For Each tf As ApplicationField In txText.ApplicationFields
 
                         ' Only fields at or after the insertion point belong to the copy just
                         ' loaded. Fields from earlier rooms lie before it and keep their text.

@@ -659,7 +659,7 @@ Partial Public Class clDiagnosiPerStampa
                 If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
 
                     Dim pCentrale_Ante As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
-                    pCentrale_Ante.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    pCentrale_Ante.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
                     ' Generator replacements whose old central serves neither heating nor DHW are
                     ' skipped here. The cooling section reads the same Generatore measures again
                     ' and keeps only those whose old central serves cooling, so one replacement
@@ -667,7 +667,7 @@ Partial Public Class clDiagnosiPerStampa
                     If Not (pCentrale_Ante.Serve_H OrElse pCentrale_Ante.Serve_W) Then Continue For
 
                     Dim pCentrale_Dopo As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleNuova)
-                    pCentrale_Dopo.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    pCentrale_Dopo.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
 
                     ' For each generator replacement three groups are merged in turn: the measure
                     ' with its costs, then the generators of the old central, then those of the
@@ -1063,13 +1063,13 @@ Partial Public Class clDiagnosiPerStampa
 
                 If pSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.Generatore Then
                     Dim pCentrale_Ante As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire)
-                    pCentrale_Ante.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    pCentrale_Ante.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
                     ' In the cooling section, replacements whose old central does not serve
                     ' cooling are skipped.
                     If Not pCentrale_Ante.Serve_C Then Continue For
 
                     Dim pCentrale_Dopo As Archivi.cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleNuova)
-                    pCentrale_Dopo.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp, Nothing)
+                    pCentrale_Dopo.Carica_INPUT_Generatori(ClGlobal.edificio, pProgettoCorrente, pFoldertemp)
 
                     pDataset = New DataSet
 

@@ -916,7 +916,7 @@ Partial Public Class clStampaAsseverazione
                 ' The new plant is looked up in ClGlobal.edificio. Its generators are loaded from
                 ' input before generatori_XML is read at 809.
                 Dim centrale_nuova As Archivi.cl_CentraleTermica = Archivi.ClGlobal.edificio.CentraliTermiche.Find(sostituzione_certificato.GUIDCentraleNuova) 'questo diventa nuovo impianto post
-                centrale_nuova.Carica_INPUT_Generatori(Archivi.ClGlobal.edificio, p_prog, foldertemp, Nothing)
+                centrale_nuova.Carica_INPUT_Generatori(Archivi.ClGlobal.edificio, p_prog, foldertemp)
                 For Each gen In centrale_nuova.generatori_XML
 
 

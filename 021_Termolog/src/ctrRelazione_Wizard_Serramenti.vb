@@ -502,7 +502,7 @@ Public Class ctrRelazione_Wizard_Serramenti
         If chkSottofinestra.Checked Then
             vale = txtSottofinestra_U.Text
             If vale <= 0 Then
-                Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.La_trasmittanza_del_sottofines, RensaTra.Controlli.LogicalMsgBox.Bottoni.Ok)
+                Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.La_trasmittanza_del_sottofines, RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                     box.SoloOk()
                     box.ShowDialog(Me)
                 End Using
@@ -512,7 +512,7 @@ Public Class ctrRelazione_Wizard_Serramenti
             vale = 0.0
             vale = txtSottofinestra_Y.Text
             If vale <= 0 Then
-                Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.La_Yie_del_sottofinestra_non_è, RensaTra.Controlli.LogicalMsgBox.Bottoni.Ok)
+                Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.La_Yie_del_sottofinestra_non_è, RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                     box.SoloOk()
                     box.ShowDialog(Me)
                 End Using
@@ -522,7 +522,7 @@ Public Class ctrRelazione_Wizard_Serramenti
             vale = 0.0
             vale = NumericUpDown_Sottofinestra.Value
             If vale <= 0 Then
-                Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.Lo_spessore_del_sottofinestra_, RensaTra.Controlli.LogicalMsgBox.Bottoni.Ok)
+                Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.Lo_spessore_del_sottofinestra_, RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                     box.SoloOk()
                     box.ShowDialog(Me)
                 End Using
@@ -557,7 +557,7 @@ Public Class ctrRelazione_Wizard_Serramenti
         Next
 
         If Not ok Then
-            Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.Almeno_un_serramento_o_una_por, RensaTra.Controlli.LogicalMsgBox.Bottoni.Ok)
+            Using box As New RensaTra.Controlli.LogicalMsgBox(My.Resources.Almeno_un_serramento_o_una_por, RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                 box.SoloOk()
                 box.ShowDialog(Me)
             End Using
@@ -618,7 +618,7 @@ Public Class ctrRelazione_Wizard_Serramenti
 
             If Not ok Then
                 ' str holds the wall of the failing row, because the loop exits on it.
-                Using box As New RensaTra.Controlli.LogicalMsgBox("La dimensione delle finestre è maggiore di quella della parete " & str, RensaTra.Controlli.LogicalMsgBox.Bottoni.Ok)
+                Using box As New RensaTra.Controlli.LogicalMsgBox("La dimensione delle finestre è maggiore di quella della parete " & str, RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.OKCANCEL)
                     box.SoloOk()
                     box.ShowDialog(Me)
                 End Using

@@ -238,9 +238,9 @@ Public Class ctrRelazione_Wizard_ZNC
             ' Tag1 holds the index into Wizard_struttureDisperdenti. The value is -1 when the list
             ' is empty, which happens for a stairwell door or when no structure faces the chosen
             ' direction.
-            Wizard.indiceParetePorta = CInt(CType(cmbParetePorta.SelectedItem, comboboxCustomItem).Tag1)
+            prog.Wizard.indiceParetePorta = CInt(CType(cmbParetePorta.SelectedItem, comboboxCustomItem).Tag1)
         Else
-            Wizard.indiceParetePorta = -1
+            prog.Wizard.indiceParetePorta = -1
         End If
         Return True
     End Function
@@ -387,10 +387,10 @@ Public Class ctrRelazione_Wizard_ZNC
         Select Case cmbPorta.SelectedIndex
             Case 0 ' Esterno
                 cmbParetePorta.Visible = True
-                For i = 0 To Wizard.Wizard_struttureDisperdenti.Count - 1
-                    If Wizard.Wizard_struttureDisperdenti(i).orientamento = (cmbDirezionePorta.SelectedIndex - 1) Then
+                For i = 0 To prog.Wizard.Wizard_struttureDisperdenti.Count - 1
+                    If prog.Wizard.Wizard_struttureDisperdenti(i).orientamento = (cmbDirezionePorta.SelectedIndex - 1) Then
                         Dim item As New comboboxCustomItem
-                        item.Text = Wizard.Wizard_struttureDisperdenti(i).nome
+                        item.Text = prog.Wizard.Wizard_struttureDisperdenti(i).nome
                         item.Tag1 = i
                         listaItems.Add(item)
                     End If

@@ -16,5 +16,10 @@ Namespace TXTextControl
         HtmlUnicode = 128
         ' the fields' values are loaded as text
         FieldValues = 256
+        ' named by 021's report pieces (Relazione, FrmStampaAutomatica): fields kept as loaded
+        TXApplicationFields = 512
+        NativeWordFields = 1024
+        AllContent = 2048
+        UnprotectedText = 4096
     End Enum
 End Namespace

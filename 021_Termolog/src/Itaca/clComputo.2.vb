@@ -51,7 +51,7 @@ Partial Public Class clComputo
 
         For Each mat As Materiale In st.Materiali
 
-            If mat.Tipo = TERMOLOG.Archivi.Elementi.Materiale.TIPO_MASSA.Vuoto Then Continue For
+            If mat.Tipo = TERMOLOG.Archivi.Elementi.Materiale.E_TIPO_MATERIALE.Vuoto_qualsiasi Then Continue For
 
             If TERMOLOG.Archivi.ClGlobal.prog.StoVerificandoCAM = True Then
                 ' During the CAM check a layer counts only if both the structure and the material

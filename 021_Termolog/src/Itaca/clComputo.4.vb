@@ -28,12 +28,12 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
         Dizionario_Strutture.Clear()
         Dim dizioZona As New Dictionary(Of Integer, String)
         Dim dizioLocale As New Dictionary(Of Integer, String)
-        For z = 1 To IstanzaProprieta.gb_numZone
+        For z = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZone
             ' A repeated zone id makes Add fail. Under On Error Resume Next that failure is
             ' skipped, so the first name stays. The same applies to room ids below.
-            dizioZona.Add(IstanzaProprieta.gb_Zone(z).id, IstanzaProprieta.gb_Zone(z).Nome)
-            For l = 1 To IstanzaProprieta.gb_Zone(z).numLoc
-                dizioLocale.Add(IstanzaProprieta.gb_Zone(z).idLocale(l), IstanzaProprieta.gb_Zone(z).Locali_Nomi(l))
+            dizioZona.Add(ClGlobal.prog.IstanzaProprieta.gb_Zone(z).id, ClGlobal.prog.IstanzaProprieta.gb_Zone(z).Nome)
+            For l = 1 To ClGlobal.prog.IstanzaProprieta.gb_Zone(z).numLoc
+                dizioLocale.Add(ClGlobal.prog.IstanzaProprieta.gb_Zone(z).idLocale(l), ClGlobal.prog.IstanzaProprieta.gb_Zone(z).Locali_Nomi(l))
             Next
         Next
         Dim ok As Boolean
@@ -319,7 +319,7 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
 
                     ' During a CAM check, a window is analysed only when it is flagged for CAM and
                     ' the user has not entered final values. Otherwise it contributes nothing.
-                    If StoVerificandoCAM Then
+                    If ClGlobal.prog.StoVerificandoCAM Then
                         If k_F.siDisCAM AndAlso Not k_F.IndicatiDallUtenteValoriFinali Then
 
                             Me.AnalizzaOpaca(k_F.primoGeometria.Ag, 0, k_F.primoVetro.NomeOpaca_Vetro, interno, False, True, usaLimiteLegge)
@@ -469,7 +469,7 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
         End If
         '------------------
 
-        _Dizionario_Categorie = New SortedDictionary(Of Elementi.Materiale.CATEGORIA_CAM, clVoce)
+        _Dizionario_Categorie = New SortedDictionary(Of Archivi.Elementi.Materiale.CATEGORIA_CAM, clVoce)
         reader.ReadStartElement("Dizionario_Categorie")
         While reader.Name.StartsWith("k_")
             ' The integer key is converted to CATEGORIA_CAM when it is added.

@@ -2,13 +2,6 @@ Namespace Chart
 Partial Public Class ctrChartJS
 
     ''' <summary>
-    ''' Saves the chart's picture (NomePNG) at the control's own size: the form 021's superbonus print calls.
-    ''' </summary>
-    Public Sub EsportaPhantom()
-        EsportaPhantom(0, 0, 0, 0, "", False, False)
-    End Sub
-
-    ''' <summary>
     ''' The envelope's heat balance page as the diagnosis print asks it (stampa: the page goes into a print; it is the
     ''' same page).
     ''' </summary>

@@ -48,7 +48,7 @@ Partial Public Class ctrChartJS
     ''' Saves the chart's picture (NomePNG) at the given size (height 0 keeps the control's proportions). The headless
     ''' browser the program exports with is not to be had here: the picture is what the control draws.
     ''' </summary>
-    Public Sub EsportaPhantom(larghezza As Integer, altezza As Integer, zoom As Single, attesa As Integer, cartella As String, apri As Boolean, stampa As Boolean)
+    Public Sub EsportaPhantom(Optional larghezza As Integer = 0, Optional altezza As Integer = 0, Optional zoom As Single = 0, Optional attesa As Integer = 0, Optional cartella As String = "", Optional apri As Boolean = False, Optional stampa As Boolean = False)
         If String.IsNullOrEmpty(NomePNG) OrElse Width <= 0 OrElse Height <= 0 Then Exit Sub
         If larghezza <= 0 Then larghezza = Width
         If altezza <= 0 Then altezza = CInt(larghezza * Height / Width)
