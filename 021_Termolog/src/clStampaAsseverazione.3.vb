@@ -73,7 +73,7 @@ Partial Public Class clStampaAsseverazione
                                 File.Copy(templateload, template_OK, True)
 
                                 Dim templateMerge As DSL.WordDocument = New DSL.WordDocument
-                                templateMerge.Open(template_OK, DSL.FormatType.Doc)
+                                templateMerge.Open(template_OK, Syncfusion.DocIO.FormatType.Doc)
                                 templateMerge.MailMerge.RemoveEmptyGroup = True
                                 templateMerge.MailMerge.RemoveEmptyParagraphs = True
                                 ' ClearFields removes merge fields that get no value, so they do
@@ -210,7 +210,7 @@ Partial Public Class clStampaAsseverazione
         File.Copy(templateload, TemplateLavoro, True)
 
         Dim templateMerge As DSL.WordDocument = New DSL.WordDocument
-        templateMerge.Open(TemplateLavoro, DSL.FormatType.Doc)
+        templateMerge.Open(TemplateLavoro, Syncfusion.DocIO.FormatType.Doc)
         templateMerge.MailMerge.RemoveEmptyGroup = True
         templateMerge.MailMerge.RemoveEmptyParagraphs = True
         templateMerge.MailMerge.ClearFields = True
@@ -297,7 +297,7 @@ Partial Public Class clStampaAsseverazione
         File.Copy(templateload, TemplateLavoro, True)
 
         Dim templateMerge As DSL.WordDocument = New DSL.WordDocument
-        templateMerge.Open(TemplateLavoro, DSL.FormatType.Doc)
+        templateMerge.Open(TemplateLavoro, Syncfusion.DocIO.FormatType.Doc)
         templateMerge.MailMerge.RemoveEmptyGroup = True
         templateMerge.MailMerge.RemoveEmptyParagraphs = True
         templateMerge.MailMerge.ClearFields = True

@@ -546,7 +546,7 @@ Public Class clStampaCarichiInvernali
         ' The fixed chapter introduction goes first, ahead of the per-room documents.
         listaDaAccodare.Add(pathDoc)
 
-        Dim Relazione As Syncfusion.DocIO.DLS.IWordDocument
+        Dim Relazione As Syncfusion.DocIO.DLS.WordDocument
 
         Dim pathSegnaposti As String
         For Each UI As Archivi.Edificio.UnitàImmobiliare In p_ed.UnitàImmobiliari

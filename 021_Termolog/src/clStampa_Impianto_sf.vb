@@ -2883,7 +2883,7 @@ durNonInserisceTesPrimario:
 
         ' Entries come out in the dictionary's enumeration order. It usually follows insertion
         ' order while nothing is removed, but Dictionary does not promise it.
-        For Each text In Me.dictLegenda
+        For Each text As KeyValuePair(Of String, String) In Me.dictLegenda
             'inserisco una nuova riga
             Me.row = table.AddRow(True, False)
             row.HeightType = TableRowHeightType.Exactly

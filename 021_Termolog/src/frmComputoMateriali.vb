@@ -54,7 +54,7 @@ Public Class frmComputoMateriali
         Me.btnSalva.Tooltip = My.Resources.Esporta_il_computo_in_formato_0
         Me.btnstampa.Tooltip = My.Resources.Stampa_il_computo
 
-        strumenti.Init_Form_SistemaRibbonBar(Me.RibbonBar3)
+        strumenti.Programma.init_Form_SistemaRibbonBar(Me.RibbonBar3)
         Me.txtCercaGenerale.Visible = False
 
         txtCercaGenerale.Focus()
@@ -137,7 +137,7 @@ Public Class frmComputoMateriali
 
         'Tipologia
         Me.gridTipologia.BeginUpdate()
-        TERMOLOG.strumenti.Griglia.InitGriglia(Me.gridTipologia, Color.White, New BrushInfo(Color.White))
+        TERMOLOG.strumenti.Griglia.InitGriglia(Me.gridTipologia, Color.White, New Syncfusion.Drawing.BrushInfo(Color.White))
         TERMOLOG.strumenti.Griglia.PulisciGriglia(Me.gridTipologia)
         ' Column 1 holds the number and column 2 the structure or row label. Columns 3 to 15 take
         ' the 13 values that ComputoTipologia writes at 3 + i.
@@ -231,7 +231,7 @@ Public Class frmComputoMateriali
 
         'STRUTTURE
         Me.gridStrutture.BeginUpdate()
-        TERMOLOG.strumenti.Griglia.InitGriglia(Me.gridStrutture, Color.White, New BrushInfo(Color.White))
+        TERMOLOG.strumenti.Griglia.InitGriglia(Me.gridStrutture, Color.White, New Syncfusion.Drawing.BrushInfo(Color.White))
         TERMOLOG.strumenti.Griglia.PulisciGriglia(Me.gridStrutture)
 
         Me.gridStrutture.ColCount = 4
@@ -278,7 +278,7 @@ Public Class frmComputoMateriali
 
         'MATERIALI
         Me.gridComputo.BeginUpdate()
-        TERMOLOG.strumenti.Griglia.InitGriglia(Me.gridComputo, Me.BackColor, New BrushInfo(Color.FromArgb(213, 220, 226)))
+        TERMOLOG.strumenti.Griglia.InitGriglia(Me.gridComputo, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
         TERMOLOG.strumenti.Griglia.PulisciGriglia(Me.gridComputo)
 
         Me.gridComputo.ColCount = 3
@@ -792,7 +792,7 @@ Public Class frmComputoMateriali
         Dim Dispersioni As New clCollezioneDispersioni_11300(pProgettoCorrente, pFolderTemp)
         Dispersioni.RetrieveFromDB_TutteLeDispersioniDiZonaRiscaldata(0, Nothing)
 
-        pComputo = New clComputo(strumenti.Nome_dbRelazioneCorrente(pFolderTemp), Dispersioni)
+        pComputo = New Itaca.clComputo(strumenti.Programma.Nome_dbRelazioneCorrente(pFolderTemp), Dispersioni)
 
         ' The bar is centred on the form. For example, a form 1200 wide with a 400-wide bar gives
         ' Left = 400.
@@ -823,8 +823,8 @@ Public Class frmComputoMateriali
                 MyGrid = gridStrutture
         End Select
         ' The file is named after the tab caption, so captions must be valid in a file name.
-        Dim XLSout As String = Path.Combine(strumenti.Folder_Progetti, TabControlAdv2.SelectedTab.Text & ".xls")
-        TERMOLOG.strumenti.Griglia.EsportaXLS(MyGrid, XLSout, strumenti.Folder_Progetti, False, True)
+        Dim XLSout As String = Path.Combine(strumenti.Programma.Folder_Progetti, TabControlAdv2.SelectedTab.Text & ".xls")
+        TERMOLOG.strumenti.Griglia.EsportaXLS(MyGrid, XLSout, strumenti.Programma.Folder_Progetti, False, True)
 
     End Sub
 
@@ -842,7 +842,7 @@ Public Class frmComputoMateriali
                 MyGrid = gridComputo
         End Select
 
-        Dim FileOut As String = Path.Combine(strumenti.Folder_Progetti, TabControlAdv2.SelectedTab.Text & ".rtf")
+        Dim FileOut As String = Path.Combine(strumenti.Programma.Folder_Progetti, TabControlAdv2.SelectedTab.Text & ".rtf")
 
         Dim dlgFile As New System.Windows.Forms.SaveFileDialog
 
@@ -850,7 +850,7 @@ Public Class frmComputoMateriali
         dlgFile.FileName = FileOut
         dlgFile.OverwritePrompt = True
         dlgFile.Title = My.Resources.Esporta_in_formato_Word_compat
-        dlgFile.InitialDirectory = Strumenti.Folder_Progetti
+        dlgFile.InitialDirectory = Strumenti.Programma.Folder_Progetti
         Dim ris As DialogResult = dlgFile.ShowDialog()
         If ris = DialogResult.OK Then
             RichTextBoxEx1.Text = ""

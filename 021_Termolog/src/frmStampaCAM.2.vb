@@ -46,7 +46,7 @@ Partial Public Class frmStampaCAM
 
         ' Add any initialization after the InitializeComponent() call.
         Me.asseverazione = asseverazione
-        advTree_SistemaColori(AdvTree1, True, False, 3)
+        Archivi.helper.advTree_SistemaColori(AdvTree1, True, False, 3)
         AdvTree1.SelectionBoxStyle = DevComponents.AdvTree.eSelectionStyle.HighlightCells
 
         ' arrCapitoli(7) has 8 elements (0 to 7); every chapter starts selected, and

@@ -5,5 +5,6 @@ Namespace Syncfusion.DocIO.DLS
         ReadOnly Property Rows As List(Of WTableRow)
         Function AddRow(isCopyFormat As Boolean, autoPopulateCells As Boolean) As WTableRow
         ReadOnly Property TableFormat As RowFormat
+        Function AddRow(isCopyFormat As Boolean) As WTableRow
     End Interface
 End Namespace

@@ -54,5 +54,10 @@ Namespace Syncfusion.DocIO.DLS
 
         ''' <summary>The table's format (default cell margins).</summary>
         Public ReadOnly Property TableFormat As New RowFormat() Implements IWTable.TableFormat
+
+        ''' <summary>Adds a row at the end with as many cells as the last row (formats copied with isCopyFormat).</summary>
+        Public Function AddRow(isCopyFormat As Boolean) As WTableRow Implements IWTable.AddRow
+            Return AddRow(isCopyFormat, True)
+        End Function
     End Class
 End Namespace

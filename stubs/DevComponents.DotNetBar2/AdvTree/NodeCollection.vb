@@ -75,5 +75,10 @@ Namespace DevComponents.AdvTree
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return _inner.GetEnumerator()
         End Function
+
+        ''' <summary>Whether the node is one of this collection's.</summary>
+        Public Function Contains(n As Node) As Boolean
+            Return IndexOf(n) >= 0
+        End Function
     End Class
 End Namespace
