@@ -541,7 +541,7 @@ Partial Public Class clStampaInterventoSuperbonus
                 Dim tmpsrt As String = String.Empty
                 'Per prima cosa mi prendo le finestre in interno progetto
                 Dim _collFinestreInterno As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
-                _collFinestreInterno.RetrieveFromDB(pNomeDB, pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.codice_asc, sEmpty, False, False)
+                _collFinestreInterno.RetrieveFromDB(pNomeDB, pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.codice_asc, String.Empty, False, False)
                 For Each _f As Archivi.Elementi.Finestra In _collFinestreInterno
                     If DizionarioPellicole.ContainsKey(String.Empty) OrElse DizionarioPellicole.ContainsKey(_f.GUID) Then
                         ' A film set on this window's GUID wins over a whole-project film, as with

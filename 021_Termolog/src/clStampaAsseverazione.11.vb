@@ -610,7 +610,7 @@ Partial Public Class clStampaAsseverazione
 
             For Each itemStr In parentListFinTrainate
                 If itemStr.tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
-                    Dim itemfin As Archivi.Elementi.Finestra = listaSerramenti.Find(itemStr.sost.IdDopo)
+                    Dim itemfin As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(itemStr.sost.IdDopo))
                     Dim tipoTelaio As String = String.Empty
                     Dim tipoVetro As String = String.Empty
 
@@ -766,7 +766,7 @@ Partial Public Class clStampaAsseverazione
                     If Val(itemverifica.Tag.Split("|"c)(1)) = itemStr.sost.IdDopo Then
                         If ListLocaliDispersione.Contains(CInt(itemverifica.Tag.Split("|"c)(2))) Then
 
-                            Dim finestraTearparellata As Archivi.Elementi.Finestra = listaSerramenti.Find(itemStr.sost.IdDopo)
+                            Dim finestraTearparellata As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(itemStr.sost.IdDopo))
                             Dim tipoSombreggiamento() As String
 
                             ' The fourth ";"-separated field of testoSchermatureMobili gives

@@ -948,7 +948,7 @@ Partial Public Class clStampaAsseverazione
                             Dim est_cop = Double.MinValue
                             Dim est_eer = Double.MinValue
 
-                            est_cop = pdc.CopGueNominale()
+                            est_cop = pdc.CopGueNominale
                             est_eer = pdc.RAFF_EER(0)
 
 

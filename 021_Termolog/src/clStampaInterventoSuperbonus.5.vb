@@ -71,7 +71,7 @@ Partial Public Class clStampaInterventoSuperbonus
             wdTemp.MailMerge.MappedFields.Clear()
             ' The second template is appended before any merge, so the merges below also fill its
             ' fields.
-            AccodaFile(wdTemp, NomeFileSolarePV, False) 'Accodo i file e non salvo
+            GestoreSyncfusion.AccodaFile(wdTemp, NomeFileSolarePV, False) 'Accodo i file e non salvo
 
 
             Dim elencoGruppi As New ArrayList
@@ -175,7 +175,7 @@ Partial Public Class clStampaInterventoSuperbonus
             wdTemp.MailMerge.ExecuteNestedGroup(dsStampa, elencoGruppi)
             ' The section is appended only after all four merges, so plants appear in the order of
             ' the scenario's measures.
-            AccodaFile(wordTor, wdTemp, True)
+            GestoreSyncfusion.AccodaFile(wordTor, wdTemp, True)
         Next
 
         ' The save runs even when no plant matched, so the file can hold no section.

@@ -831,7 +831,7 @@ Namespace Solare
         End Sub
 
 
-        Public Sub New(ByVal _p_pathSlrX As String, ByVal _p_nomeDBPerComune As String, ByVal folder As String, ByVal _AvviatoDaEsterno As Boolean, ByVal _UNI_TS_11300_2012 As Boolean, Optional ByVal UsaNuovidatiClima As Boolean = False, Optional firsttimecalcolo As Boolean = True)
+        Public Sub New(ByVal _p_pathSlrX As String, ByVal _p_nomeDBPerComune As String, ByVal folder As String, Optional ByVal _AvviatoDaEsterno As Boolean = False, Optional ByVal _UNI_TS_11300_2012 As Boolean = False, Optional ByVal UsaNuovidatiClima As Boolean = False, Optional firsttimecalcolo As Boolean = True)
             On Error Resume Next
             Utilizza_DatiClimatici_10349_2013 = True
             AzimutInclinazioneInputGrafico = True

@@ -199,7 +199,7 @@ Namespace Solare
         Public Sub New(ByVal _p_pathPhvX As String,
                        ByVal _p_nomeDBPerComune As String,
                        ByVal folder As String,
-                       ByVal _AvviatoDaEsterno As Boolean, ByVal UsaNuoviDatiClima As Boolean)
+                       Optional ByVal _AvviatoDaEsterno As Boolean = False, Optional ByVal UsaNuoviDatiClima As Boolean = False)
 
             On Error Resume Next
             ' Every construction gets a new GUID.

@@ -687,11 +687,11 @@ Partial Public Class Relazione
                             ' take the negation of their distribution's boolTabellareIdronico.
                             Select Case CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).Tipologia
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
-                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).DistribuzioneAeraulica, cl_Distribuzione_SI).boolTabellareIdronico
+                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico_H).DistribuzioneAeraulica, cl_Distribuzione_SI).boolTabellareIdronico
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                     boolTabellare = False
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
-                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).DistribuzioneIdronica, cl_Distribuzione_SI).boolTabellareIdronico
+                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico_H).DistribuzioneIdronica, cl_Distribuzione_SI).boolTabellareIdronico
                             End Select
                             ' Fi_des is replaced by "-" only for method MC006 with boolTabellare
                             ' set.

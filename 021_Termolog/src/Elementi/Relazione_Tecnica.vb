@@ -101,7 +101,7 @@ Namespace Elementi
             ' The outputs come back through the arguments, in this order: effective power, gross
             ' area, then minimum power. The last flag is True when the certification is the
             ' building's own.
-            Call Edificio.SolariFotovoltaici.PHVpotenzaEffettiva_PHVsLorda_PHVfabbisognoAnnuo(PHVpotenzaEffettiva, PHVsLorda, PHVpotenzaMinima, , GUID_Certificazione, GUID_Certificazione = Edificio.GUID, Me.folderTemp)
+            Call Edificio.SolariFotovoltaici.PHVpotenzaEffettiva_PHVsLorda_PHVfabbisognoAnnuo(PHVpotenzaEffettiva, PHVsLorda, PHVpotenzaMinima, False, GUID_Certificazione, GUID_Certificazione = Edificio.GUID, Me.folderTemp)
 
             ' PFOTO_MIN fills this value and VERPFOTO prints it. VERPFOTO shows the verdict only
             ' if PFOTO_MIN was handled earlier in the loop; otherwise it prints an empty string.
