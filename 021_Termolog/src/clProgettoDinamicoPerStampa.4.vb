@@ -120,7 +120,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         Me.MotoreOrario.ValoriAnnuali()
 
 
-        Using c As New TERMOLOG.ArchiviUI.MotoreOrario.ctrMotoreOrario_DatiClimatici
+        Using c As New ArchiviUI.MotoreOrario.ctrMotoreOrario_DatiClimatici
             c.MotoreOrario = MotoreOrario
             c.New_Load()
             c.EsportazioneGraficiStampa()

@@ -510,7 +510,7 @@ Partial Public Class clProgettoDinamicoPerStampa
             If SOLOMEDIE Then 'Giornalmente
                 For iGiorno As Integer = 0 To MotoreOrario.MediaGiornaliera.Count - 1
                     Dim data As Date = MotoreOrario.MediaGiornaliera.Data(iGiorno)
-                    Dim row As EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Medie = MotoreOrario.MediaGiornaliera
+                    Dim row As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Medie = MotoreOrario.MediaGiornaliera
                     If data >= dataIniziale Then
                         ' Stops at the first day past the range. This assumes MediaGiornaliera is
                         ' in date order.
@@ -643,7 +643,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         ' Each month name is listed only once, but every row adds one value to each series. The
         ' labels line up with the values only when there is one row per month.
         For iCalc As Integer = 0 To MotoreOrario.StatisticheUnderOverHeatingOccupancy.Count - 1
-            Dim row As EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatUnderOverHeating = MotoreOrario.StatisticheUnderOverHeatingOccupancy(iCalc)
+            Dim row As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_StatUnderOverHeating = MotoreOrario.StatisticheUnderOverHeatingOccupancy(iCalc)
             ' The abbreviated month name comes from row.Mese, which must be 1 to 12.
             MeseCorrente = MonthName(row.Mese, True)
             If listaMesi.Contains(MeseCorrente) = False Then listaMesi.Add(MeseCorrente)

@@ -892,7 +892,7 @@ Public Class clStampaDiagnosiConsip
         ZoneArchivio = New Archivi.Edificio.clCollezione_ZoneRiscaldate(p_prog, foldertemp, False)
         ' Only heating zones are loaded, so Find in Risultati_TableZR can only resolve zones of
         ' that kind.
-        ZoneArchivio.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_RISCALDAMENTO, p_ed, String.Empty, False, False, False)
+        ZoneArchivio.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_RISCALDAMENTO, p_ed, String.Empty, False, False, False)
 
 
         '------------------------------------------------

@@ -364,7 +364,7 @@ Partial Public Class clStampaL10_sf
                 ' permeability enum's description text.
                 For Each skip_val As clElementoVerifica_U In x1.VerificaU_Serramenti
                     dataset.Tables("Serramenti_U").Rows.Add(
-                     New Object() {skip_val.Descrizione, skip_val.U_str, skip_val.Ulimite_str, Archivi.clProgetto.GetEnumDescription(skip_val.Permeabilita)})
+                     New Object() {skip_val.Descrizione, skip_val.U_str, skip_val.Ulimite_str, Archivi.clProgetto.GetEnumDescription(CType(skip_val.Permeabilita, Archivi.Elementi.Finestra.E_CLASSE_PERMEABILITA))})
                 Next
             Else
                 dataset.Tables("Serramenti_U").Rows.Add(

@@ -1062,7 +1062,7 @@ durNonInserisceTesPrimario:
 
         ' Runs only when some storage serves this service. Which storages and which rows
         ' appear depends on legge90_lombardia.
-        If DettagliImpianto.PresentiAccumuli(SingoloServizio) Then
+        If DettagliImpianto.PresentiAccumuli_perServizio(SingoloServizio) Then
 
             dictLegenda = New Dictionary(Of String, String)
 
