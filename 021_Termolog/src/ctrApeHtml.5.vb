@@ -153,7 +153,7 @@ Partial Public Class ctrApeHtml
             ' Zones are numbered from 1 while the loop counts from 0.
             Dim idZona As Integer = i + 1
             Dim listaTemp As New List(Of clDispersione_11300)
-            listaTemp = disps.Where(Function(x) x.ID_ZONE(Nothing) = idZona).ToList()
+            listaTemp = disps.Where(Function(x) x.IDZona = idZona).ToList()
 
             For k As Integer = 0 To listaTemp.Count - 1
                 ' Every dispersion of the zone with zero AreaNetta is reported by name, one
@@ -261,7 +261,7 @@ Partial Public Class ctrApeHtml
 
                     Dim contatoreMat As Integer = 0
                     For k As Integer = 0 To tempOpaca.Materiali.Count - 1
-                        If tempOpaca.Materiali(k).Tipo <> E_TIPO_MATERIALE.CameraAria Then
+                        If tempOpaca.Materiali(k).Tipo <> Archivi.Elementi.Materiale.E_TIPO_MATERIALE.CameraAria Then
                             ' Air cavities never count, and resistance is rounded to four
                             ' decimals, so a layer with R 0.00004 counts as zero. A structure
                             ' left with no counted layer is reported.

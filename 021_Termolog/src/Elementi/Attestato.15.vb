@@ -12,7 +12,7 @@ Partial Public Class Attestato
     ''' the fields taken from the table row, and saves it back under the same GUID_GEN. Categories
     ''' without a Case branch are left untouched.
     ''' </summary>
-    Private Sub aggiornaDatiGeneratore(ByVal genTabella As IG.TabellaImpiantiRiscJSON, ByVal ignoraCodiceCatasto As Boolean)
+    Private Sub aggiornaDatiGeneratore(ByVal genTabella As TabellaImpiantiRiscJSON, ByVal ignoraCodiceCatasto As Boolean)
         Try
             Select Case genTabella.categoria
 
@@ -158,7 +158,7 @@ Partial Public Class Attestato
     ''' updates only the first match. If no GUID matches, nothing changes. The years are copied as
     ''' they are, with no blank check, so an empty year in the row clears the stored one.
     ''' </summary>
-    Private Sub aggiornaDatiTrasporto(ByVal genTabella As IG.TabellaImpiantiRiscJSON)
+    Private Sub aggiornaDatiTrasporto(ByVal genTabella As TabellaImpiantiRiscJSON)
         For i As Integer = 0 To Archivi.ClGlobal.edificio.Trasporto_Ascensori.Count - 1
             If Archivi.ClGlobal.edificio.Trasporto_Ascensori(i).GUID = genTabella.GUID_GEN Then
                 Archivi.ClGlobal.edificio.Trasporto_Ascensori(i).AnnoInstallazione = genTabella.annoInstallazione
@@ -237,11 +237,11 @@ Partial Public Class Attestato
                                 'comuni
                                 If temp.citta_abitazione <> "" Then
                                     temp.Comune_Abitazione = New ComuneSlim
-                                    temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                                    temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                                 End If
                                 If temp.citta_studio <> "" Then
                                     temp.Comune_Studio = New ComuneSlim
-                                    temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                                    temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                                 End If
                                 temp.WriteOnDBSqlce()
                                 id = temp.ID
@@ -257,11 +257,11 @@ Partial Public Class Attestato
                             'comuni
                             If anagrafica.citta_abitazione <> "" Then
                                 anagrafica.Comune_Abitazione = New ComuneSlim
-                                anagrafica.Comune_Abitazione.RetrieveFromDb(anagrafica.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                                anagrafica.Comune_Abitazione.RetrieveFromDbSqlCE(anagrafica.citta_abitazione, Strumenti.Programma.Nome_db)
                             End If
                             If anagrafica.citta_studio <> "" Then
                                 anagrafica.Comune_Studio = New ComuneSlim
-                                anagrafica.Comune_Studio.RetrieveFromDb(anagrafica.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                                anagrafica.Comune_Studio.RetrieveFromDbSqlCE(anagrafica.citta_studio, Strumenti.Programma.Nome_db)
                             End If
                             anagrafica.WriteOnDBSqlce()
                             id = anagrafica.ID
@@ -279,11 +279,11 @@ Partial Public Class Attestato
                         'comuni
                         If temp.citta_abitazione <> "" Then
                             temp.Comune_Abitazione = New ComuneSlim
-                            temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                            temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                         End If
                         If temp.citta_studio <> "" Then
                             temp.Comune_Studio = New ComuneSlim
-                            temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                            temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                         End If
                         temp.WriteOnDBSqlce()
                         id = temp.ID
@@ -301,11 +301,11 @@ Partial Public Class Attestato
                     'comuni
                     If temp.citta_abitazione <> "" Then
                         temp.Comune_Abitazione = New ComuneSlim
-                        temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                        temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                     End If
                     If temp.citta_studio <> "" Then
                         temp.Comune_Studio = New ComuneSlim
-                        temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                        temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                     End If
                     temp.WriteOnDBSqlce()
                     id = temp.ID
