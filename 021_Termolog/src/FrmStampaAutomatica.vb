@@ -275,7 +275,7 @@ Partial Public Class FrmStampaAutomatica
             Else 'Centralizzato
                 If p_prog.IsCalcolatoMotoreCENED2 Then
                     'Imapianto centralizzato ma le terminali sono decentralizzate
-                    If UInonCalcolatotramitemotoreCENED.Count > 0 AndAlso (Not ClCENED_Plus_2_0.UIcalcolata(p_ed.GUID, E_DECRETO.Decreto_SuperBonus)) Then
+                    If UInonCalcolatotramitemotoreCENED.Count > 0 AndAlso (Not ClCENED_Plus_2_0.UIcalcolata(p_ed.GUID, eDECRETO.Decreto_SuperBonus)) Then
                         ' prog here is the imported global project, not the p_prog argument.
                         If Not prog.SoloBonusFiscali Then
                             MsgBox(My.Resources.Resources.L_impianto_di_riscaldamento_è_, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Avviso")
@@ -335,7 +335,7 @@ Partial Public Class FrmStampaAutomatica
         On Error Resume Next
         Select Case prog.Decreto
             ' These five decrees share the national templates.
-            Case E_DECRETO.Decreto_Asseverazione_EcoBonus, E_DECRETO.Decreto_Requisiti_FER, E_DECRETO.Decreto_Attuativo, E_DECRETO.Decreto_SuperBonus_office, E_DECRETO.Decreto_SuperBonus_house
+            Case eDECRETO.Decreto_Asseverazione_EcoBonus, eDECRETO.Decreto_Requisiti_FER, eDECRETO.Decreto_Attuativo, eDECRETO.Decreto_SuperBonus_office, eDECRETO.Decreto_SuperBonus_house
                 Select Case prog.TipoIntervento_Legge90
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Naevlarix.txt")
@@ -344,7 +344,7 @@ Partial Public Class FrmStampaAutomatica
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Naevlarix.txt")
                 End Select
-            Case E_DECRETO.Decreto_LOMBARDIA
+            Case eDECRETO.Decreto_LOMBARDIA
                 Select Case prog.TipoIntervento_Legge90
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Lombardia.txt")
@@ -354,7 +354,7 @@ Partial Public Class FrmStampaAutomatica
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Lombardia.txt")
                 End Select
 
-            Case E_DECRETO.Decreto_EMILIA_ROMAGNA
+            Case eDECRETO.Decreto_EMILIA_ROMAGNA
                 Select Case prog.TipoIntervento_Legge90
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_EmiliaRomagna.txt")
