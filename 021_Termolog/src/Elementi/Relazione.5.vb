@@ -33,12 +33,12 @@ Namespace Elementi
             End If
 
             ' Passed ByRef, so the caller receives this new instance.
-            verifiche_STRUTTURE = New ElencoStrutturePerVerifica(folderTemp,
-                                                                eCertificazione,
+            verifiche_STRUTTURE = New ElencoStrutturePerVerifica(eCertificazione,
                                                                 GUID_Certificazione,
                                                                 ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge,
                                                                 Edificio,
-                                                                progettoCorrente
+                                                                progettoCorrente,
+                                                                folderTemp
                                                                 )
 
             verifiche_STRUTTURE.StoCompilandoRelazioneIsolamento = True 'DEVE ESEGUIRE TUTTI I CALCOLI COMPRESI INDICI DI PRESTAZIONE ENERGETICA  - 20160919
