@@ -338,7 +338,7 @@ Partial Public Class clDiagnosiPerStampa
             cwchartDiagnosi.SvuotaGrafico()
 
             ' insert servizi
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.H)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.H)
             prezzoStimato += prezzo
             ' Services at zero get no slice. They still add to prezzoStimato, but adding zero
             ' leaves it unchanged.
@@ -347,35 +347,35 @@ Partial Public Class clDiagnosiPerStampa
                 serieColore.Add("H", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.H) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.W)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.W)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("W", prezzo))
                 serieColore.Add("W", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.W) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.C)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.C)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("C", prezzo))
                 serieColore.Add("C", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.C) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.V)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.V)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("V", prezzo))
                 serieColore.Add("V", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.V) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.L)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.L)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("L", prezzo))
                 serieColore.Add("L", "'" & clDati.getColoreServizio_HEX(clDati.E_SINGOLO_SERVIZIO.L) & "'")
             End If
 
-            prezzo = cB.get_ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.T)
+            prezzo = cB.ConsumoServizio(clDati.E_SINGOLO_SERVIZIO.T)
             prezzoStimato += prezzo
             If prezzo > 0 Then
                 lstKvp.Add(New KeyValuePair(Of String, Double)("T", prezzo))

@@ -37,7 +37,7 @@ Partial Public Class Relazione
     ''' plain sum. A table value with no case below leaves res at zero, so the function returns 0
     ''' for it rather than failing.
     ''' </summary>
-    Private Function CalcolaNearby(singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO, qualeTabella As TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA) As Double
+    Private Function CalcolaNearby(singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO, qualeTabella As TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA) As Double
         ' From here on any run-time error is ignored and execution goes on with the next
         ' statement. This covers a unit or plant calculation object that is Nothing, or an array
         ' with fewer than twelve months. The statement that failed adds nothing, so that month
@@ -75,11 +75,11 @@ Partial Public Class Relazione
                 ' Grid electricity is summed over the units even when the service is centralized.
                 ' It uses the same per-unit outPhv results as the independent branch, so both
                 ' branches give the same figure for this table.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
 
                     ' Units are the outer loop and months the inner one; each unit's twelve values
                     ' are added before moving to the next unit.
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 ' Each monthly value is divided by 3.6 before it is added. A unit
@@ -96,210 +96,210 @@ Partial Public Class Relazione
 
                 ' Each fuel case copies the plant's monthly Qdel_i_ array for that fuel as it is.
                 ' No division is applied, unlike the grid electricity case above.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
-                        End Select
-                    Next
-
-
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
-
-                    For i As Integer = 0 To 11
-                        Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
                         End Select
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                        End Select
-                    Next
-
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
-
-                    For i As Integer = 0 To 11
-                        Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                         End Select
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
 
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
+
+                    For i As Integer = 0 To 11
+                        Select Case singoloServizio
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                        End Select
+                    Next
+
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
 
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                        End Select
+                    Next
+
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
+
+
+                    For i As Integer = 0 To 11
+                        Select Case singoloServizio
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                         End Select
                     Next
 
                 ' Heat pump production comes straight from the plant's monthly Qos_POMPE values.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
                         End Select
                     Next
 
                 ' Solar production and on-site solar electricity are both filled from the same
                 ' Q_sol_out array. For a given service the two tables therefore always show the
                 ' same numbers.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
                         End Select
                     Next
 
                 ' Renewable, non-renewable and total primary energy are read from three separate
                 ' plant arrays. Nothing here checks that renewable plus non-renewable equals the
                 ' total.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
                         End Select
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
                         End Select
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
 
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
                         End Select
                     Next
 
                 ' For QR the plant's own monthly QR values are used as they are. No ratio is
                 ' computed in this branch, unlike the per-unit branch below.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.QR
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.QR
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = UnitaCalcoloH_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = UnitaCalcoloW_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = UnitaCalcoloC_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = UnitaCalcoloL_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = UnitaCalcoloV_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
                         End Select
                     Next
 
@@ -312,9 +312,9 @@ Partial Public Class Relazione
                 ' Per-unit branch. Every case adds (+=) each unit's monthly value onto res, so
                 ' res(i) ends up as the sum over all units. With no units every month stays 0.
                 ' Only this branch has transport (Img) cases, read from the unit's T results.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_Energia_elettrica_rete
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
@@ -332,9 +332,9 @@ Partial Public Class Relazione
 
                 ' Fuels are read from each unit's out_UnitaCalcolo?_2013 object and added without
                 ' conversion. Only grid electricity is divided by 3.6.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -349,9 +349,9 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GASOLIO
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -365,9 +365,9 @@ Partial Public Class Relazione
                         Next
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GPL
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -383,9 +383,9 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_OLIO_COMBUSTIBILE
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -400,9 +400,9 @@ Partial Public Class Relazione
 
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_SOLIDA
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -416,9 +416,9 @@ Partial Public Class Relazione
                         Next
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERISCALDAMENTO
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
@@ -433,8 +433,8 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_CARBONE
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
@@ -447,8 +447,8 @@ Partial Public Class Relazione
                         Next
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_BIOMASSA_LIQUIDA_GASSOSA
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
@@ -462,9 +462,9 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_RIFIUTI_SOLIDI_URBANI
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
@@ -478,9 +478,9 @@ Partial Public Class Relazione
                     Next
 
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_TELERAFFRESCAMENTO
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
@@ -494,9 +494,9 @@ Partial Public Class Relazione
                     Next
 
                 ' Heat pump production adds up Qos_POMPE over all units, month by month.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -513,9 +513,9 @@ Partial Public Class Relazione
 
                 ' As in the centralized branch, both solar tables share Q_sol_out and always give
                 ' the same total.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Sol, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_OnSite_Energia_elettrica_Sol
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Q_sol_out(i)
@@ -530,9 +530,9 @@ Partial Public Class Relazione
 
                 ' Renewable, non-renewable and total primary energy are summed over the units
                 ' independently of one another.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -547,9 +547,9 @@ Partial Public Class Relazione
 
                     Next
 
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_non_rinnovabile
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -563,9 +563,9 @@ Partial Public Class Relazione
                         Next
 
                     Next
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale
 
-                    For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
@@ -582,7 +582,7 @@ Partial Public Class Relazione
 
                 ' QR is not summed over units. It is rebuilt each month from the units' summed
                 ' renewable and total primary energy.
-                Case TERMOLOG.Elementi.clGriglia_EnergiaPrimaria.E_TABELLA.QR
+                Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.QR
                     'VA FATTO LA RINNOVABILE * 100 / IL FABBISOGNO TOTALE
 
                     Dim fabbisogno(11) As Double
@@ -596,7 +596,7 @@ Partial Public Class Relazione
 
                         ' The two sums for month i only ever use index i, so each month's ratio
                         ' depends on that month's data alone.
-                        For Each UI As Archivi.Edificio.UnitàImmobiliare In UnitàImmobiliari
+                        For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : fabbisogno(i) += UI.out_UnitaCalcoloH_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : fabbisogno(i) += UI.out_UnitaCalcoloW_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
