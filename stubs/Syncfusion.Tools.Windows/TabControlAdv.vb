@@ -170,7 +170,10 @@ Namespace Syncfusion.Windows.Forms.Tools
             MyBase.OnMouseClick(e)
             For Each t In Tabs()
                 If CloseBox(t.Key, t.Value).Contains(e.Location) Then
+                    Dim p = TryCast(Controls(t.Key), TabPageAdv)
+                    If p IsNot Nothing AndAlso Not p.ChiedeChiusura() Then Return
                     Controls.RemoveAt(t.Key)
+                    If p IsNot Nothing Then p.Chiusa()
                     Return
                 End If
                 If t.Value.Contains(e.Location) Then SelectedIndex = t.Key

@@ -31,5 +31,19 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
 
         Public Property IsTransparent As Boolean
+
+        Public Event Closing(sender As Object, args As TabPageAdvClosingEventArgs)
+        Public Event Closed As System.EventHandler
+
+        ' From the tab's close box: asks Closing, then the control removes the page and Closed follows.
+        Friend Function ChiedeChiusura() As Boolean
+            Dim a As New TabPageAdvClosingEventArgs(Me)
+            RaiseEvent Closing(Me, a)
+            Return Not a.Cancel
+        End Function
+
+        Friend Sub Chiusa()
+            RaiseEvent Closed(Me, System.EventArgs.Empty)
+        End Sub
     End Class
 End Namespace

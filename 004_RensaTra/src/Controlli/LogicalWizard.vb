@@ -21,6 +21,10 @@ Namespace Controlli
             Controls.Add(panelFooter)
             InitPagine()
             AddHandler WizardPageChanged, Sub(s, e) OnWizardPageChanged(New DevComponents.DotNetBar.WizardCancelPageChangeEventArgs(e.OldPage, e.NewPage, e.PageChangeSource))
+            AddHandler WizardPageChanging, Sub(s, e)
+                                               OnWizardPageChanging(e)
+                                               If Not e.Cancel Then SaltaPagine(e)
+                                           End Sub
             AddHandler FinishButtonClick, Sub(s, e) Fine()
             AddHandler CancelButtonClick, Sub(s, e)
                                               Annulla()
@@ -40,6 +44,10 @@ Namespace Controlli
         Protected Overridable Sub OnWizardPageChanged(ByVal e As DevComponents.DotNetBar.WizardCancelPageChangeEventArgs)
         End Sub
 
+        ''' <summary>Prima del cambio di pagina: dopo di essa (se non annullato) si saltano le pagine con Skip, nel verso del passo.</summary>
+        Protected Overridable Sub OnWizardPageChanging(ByVal e As DevComponents.DotNetBar.WizardCancelPageChangeEventArgs)
+        End Sub
+
         ''' <summary>Aggiunge una pagina (un controllo IWizardable), col suo titolo e la sua descrizione.</summary>
         Public Sub Add(ByVal pagina As Wizard.IWizardable)
             Pagine.Add(pagina)
@@ -51,13 +59,32 @@ Namespace Controlli
             WizardPages.Add(p)
         End Sub
 
-        Public Function SelectedPageIndex() As Integer
-            Return WizardPages.IndexOf(SelectedPage)
-        End Function
+        Public Property SelectedPageIndex() As Integer
+            Get
+                Return WizardPages.IndexOf(SelectedPage)
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < WizardPages.Count Then SelectedPage = WizardPages(value)
+            End Set
+        End Property
 
         ''' <summary>Mostra la prima pagina.</summary>
         Public Overridable Sub New_Load()
             If WizardPages.Count > 0 Then SelectedPage = WizardPages(0)
+        End Sub
+
+        ' Le pagine con Skip si saltano nel verso del passo; oltre l'ultima (o la prima) il passo si annulla.
+        Private Sub SaltaPagine(ByVal e As DevComponents.DotNetBar.WizardCancelPageChangeEventArgs)
+            Dim i = WizardPages.IndexOf(e.NewPage)
+            Dim passo = If(i < WizardPages.IndexOf(e.OldPage), -1, 1)
+            While i >= 0 AndAlso i < Pagine.Count AndAlso Pagine(i).Skip
+                i += passo
+            End While
+            If i < 0 OrElse i >= WizardPages.Count Then
+                e.Cancel = True
+            Else
+                e.NewPage = WizardPages(i)
+            End If
         End Sub
 
         Private Sub Fine()

@@ -339,6 +339,28 @@ Public Class clIstanzaDetrazioni
     Public Property StatoVerifiche As List(Of STATO_VERIFICA)
 
     ''' <summary>
+    ''' The index of each check in StatoVerifiche: the same numbers as VERIFICHE_DETRAZIONE.
+    ''' </summary>
+    Public Enum VERIFICHE
+        congruità_INTERVENTO = 0
+        Trasmittanza_Strutture = 1
+        Condensa_superficiale = 2
+        Condensa_interstiziale = 3
+        muffa = 4
+        HprimoT = 5
+        ggl_sh = 6
+        Detrazioni = 7
+        Ucredil = 8
+        Generatore = 9
+        Progetto = 10
+        AreaSerramenti = 11
+        congruità_INTERVENTO_Opache = 12
+        SistemiImp = 13
+        Asseveratori_EmiliaRomagna = 14
+        Asseveratori_Piemonte = 15
+    End Enum
+
+    ''' <summary>
     ''' A scenario fails only if a required check is explicitly NonVerificato. ND counts as passing,
     ''' so a check that was never run does not block the result.
     ''' </summary>

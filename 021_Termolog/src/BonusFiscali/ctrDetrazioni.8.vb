@@ -440,9 +440,9 @@ Partial Public Class ctrDetrazioni
         If daXML Then
             ' The overall icon receives the same third argument that the request tests used in
             ' this mode.
-            SettaIconaVerifiche(clDetrazioni.Item(pScenarioCollettivo, progInterventoProgetto))
+            SettaIconaVerifiche(clDetrazioni.Verificato(pScenarioCollettivo, progInterventoProgetto))
         Else
-            SettaIconaVerifiche(clDetrazioni.Item(pScenarioCollettivo, Nothing))
+            SettaIconaVerifiche(clDetrazioni.Verificato(pScenarioCollettivo, Nothing))
         End If
 
         ' Restores the cursor set at the start. Because errors resume at the next statement, this

@@ -59,6 +59,7 @@ Partial Public Class ctrDetrazioni
     ''' </summary>
     Private IstanzaVerifiche90 As Dictionary(Of String, VerificheDiLegge.clVerificheLegge90)
     Private IstanzaVerificheCENED2 As VerificheDiLegge.clVerificheLeggeCENED2
+    Private IstanzaVerifiche As VerificheDiLegge.clVerificheLeggeDetrazioni
     Private RisultatiCertificazione As Dictionary(Of String, Archivi.clCertificazione_OUTPUT)
 
     Private pScenari As Archivi.Certificazione.Scenari

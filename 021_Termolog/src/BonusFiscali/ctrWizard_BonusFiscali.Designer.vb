@@ -1,7 +1,7 @@
 Namespace BonusFiscali
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ctrWizard_BonusFiscali
-    Inherits RensaTra.Wizard.LogicalWizard
+    Inherits RensaTra.Controlli.LogicalWizard
 
     'UserControl esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -6,7 +6,7 @@ Imports System.Linq
 Namespace BonusFiscali
 ''' <summary>Controllo che contiene l'inserimento degli interventi dissipativi per ottenere gli ecobonus/superbonus</summary>
 Public Class ctrWizard_BonusFiscali
-    Inherits RensaTra.Wizard.LogicalWizard
+    Inherits RensaTra.Controlli.LogicalWizard
 
     Public Sub New()
 

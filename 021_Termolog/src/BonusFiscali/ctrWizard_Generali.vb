@@ -31,7 +31,7 @@ Friend Class ctrWizard_Generali
 
     Public Property Skip As Boolean Implements RensaTra.Wizard.IWizardable.Skip
 
-    Public Sub New_Load()
+    Public Sub New_Load() Implements RensaTra.Wizard.IWizardable.New_Load
         On Error Resume Next
         esci = True
         ' The two upper panels are sized to their tables' bottom edges, so the description panel
@@ -388,7 +388,7 @@ Friend Class ctrWizard_Generali
 
 #End Region
 
-    Public Function Crea() As Boolean Implements RensaTra.Wizard.IWizardable.Crea
+    Public Function Crea() As Boolean
         ' Registra's checks and saves come first. A False result stops creation before any file or
         ' municipality data is copied. This method has no On Error, so exceptions from the calls
         ' below propagate to the caller.

@@ -51,7 +51,7 @@ Partial Friend Class ctrWizard_Sostituzione
 
 	Public Property Skip As Boolean Implements IWizardable.Skip
 
-	Public Sub New_Load()
+	Public Sub New_Load() Implements IWizardable.New_Load
 
 		On Error Resume Next
 

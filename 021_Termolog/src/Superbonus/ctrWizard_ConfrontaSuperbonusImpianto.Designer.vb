@@ -26,7 +26,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusImpianto
         Me.components = New System.ComponentModel.Container()
         Me.LogicalLabel11 = New RensaTra.Controlli.LogicalLabel(Me.components)
         Me.cmbCentrale = New DevComponents.DotNetBar.Controls.ComboBoxEx()
-        Me.CtrGestioneGeneratori1 = New Termolog.Superbonus.ctrGestioneGeneratori()
+        Me.CtrGestioneGeneratori1 = New Termolog.ctrGestioneGeneratori()
         Me.CheckBoxX2 = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.SuspendLayout()
         '
@@ -97,7 +97,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusImpianto
     End Sub
     Friend WithEvents LogicalLabel11 As RensaTra.Controlli.LogicalLabel
     Friend WithEvents cmbCentrale As DevComponents.DotNetBar.Controls.ComboBoxEx
-    Friend WithEvents CtrGestioneGeneratori1 As Termolog.Superbonus.ctrGestioneGeneratori
+    Friend WithEvents CtrGestioneGeneratori1 As Termolog.ctrGestioneGeneratori
     Friend WithEvents CheckBoxX2 As DevComponents.DotNetBar.Controls.CheckBoxX
 
 End Class

@@ -25,7 +25,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusSerramenti
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.PanelSerramento = New System.Windows.Forms.Panel()
-        Me.CtrConfronta_Schermature1 = New Termolog.Superbonus.ctrConfronta_Schermature()
+        Me.CtrConfronta_Schermature1 = New Termolog.ctrConfronta_Schermature()
         Me.LogicalLabel1 = New RensaTra.Controlli.LogicalLabel(Me.components)
         Me.cmbVetro = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.cmbTelaio = New DevComponents.DotNetBar.Controls.ComboBoxEx()
@@ -120,7 +120,7 @@ Partial Class ctrWizard_ConfrontaSuperbonusSerramenti
     Friend WithEvents cmbTelaio As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents cmbVetro As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents LogicalLabel1 As RensaTra.Controlli.LogicalLabel
-    Friend WithEvents CtrConfronta_Schermature1 As Termolog.Superbonus.ctrConfronta_Schermature
+    Friend WithEvents CtrConfronta_Schermature1 As Termolog.ctrConfronta_Schermature
 
 End Class
 End Namespace

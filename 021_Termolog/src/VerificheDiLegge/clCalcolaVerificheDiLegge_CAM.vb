@@ -30,9 +30,9 @@ Namespace VerificheDiLegge
 			End Set
 		End Property
 		Property VerificheStruttureUI As List(Of ElencoStrutturePerVerifica)
-		Property MotoreOrario As EN_ISO_DIS_52016.clEN_ISO_DIS_52016
+		Property MotoreOrario As Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016
 		Property VerificheStruttureOrario As ElencoStrutturePerVerificaOraria
-		Property Computo() As clComputo
+		Property Computo() As Itaca.clComputo
 		Property Materiali() As List(Of MaterialeCAM)
 		Property VerificaMaterialiLimiteDiLegge() As Boolean
 		ReadOnly Property HaMateriali As Boolean

@@ -102,7 +102,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
     ''' nothing in this class clears the cache. A GUID with no panel is cached as Nothing, so later
     ''' calls return Nothing without searching again.
     ''' </summary>
-    Private Default ReadOnly Property SolareTer(guid As String) As Archivi.Solare.clSolare
+    Friend Default ReadOnly Property SolareTer(guid As String) As Archivi.Solare.clSolare
         Get
             If DictSolT Is Nothing Then DictSolT = New Dictionary(Of String, Archivi.Solare.clSolare)
             If Not (DictSolT.ContainsKey(guid)) Then

@@ -31,7 +31,7 @@ Public Class ctrAnalisiVerifiche_Gglsh
     ''' handed to ApplicaSchermaturaDiIntervento and later to Schermatura, so whatever the
     ''' substitution does to it is what Schermatura reads.
     ''' </summary>
-    Default Private ReadOnly Property Finestra(ByVal idfinestra As Integer) As Finestra
+    Default Friend ReadOnly Property Finestra(ByVal idfinestra As Integer) As Finestra
         Get
             If DictSerramenti Is Nothing Then
                 DictSerramenti = New Dictionary(Of Integer, Finestra)

@@ -100,7 +100,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
     ''' <summary>
     ''' Returns Nothing both before the tiles are loaded and for a check with no tile.
     ''' </summary>
-    Public ReadOnly Property StatoVerifica(verifica As clBonusFiscali.VERIFICHE_DETRAZIONE) As clBonusFiscali.STATO_VERIFICA?
+    Default Public ReadOnly Property StatoVerifica(verifica As clBonusFiscali.VERIFICHE_DETRAZIONE) As clBonusFiscali.STATO_VERIFICA?
         Get
             If ListaDetrazioni Is Nothing Then
                 Return Nothing
@@ -112,7 +112,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
         End Get
     End Property
 
-    Public ReadOnly Property StatoVerifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clBonusFiscali.STATO_VERIFICA? Implements IRisultatiVerifiche.StatoVerifica
+    Default Public ReadOnly Property StatoVerifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clBonusFiscali.STATO_VERIFICA? Implements IRisultatiVerifiche.StatoVerifica
         Get
             If ListaVerifiche Is Nothing Then
                 Return Nothing
@@ -176,7 +176,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
     <Browsable(False)>
     <Description("Ritorna la griglia di tipo E_TABELLE_VERIFICHE.")>
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-    ReadOnly Property Griglia_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche
+    ReadOnly Property Griglia_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche Implements IRisultatiVerifiche.Grid_Verifica
         Get
             If ListaGriglieVerifiche Is Nothing Then ListaGriglieVerifiche = New Dictionary(Of clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE, clGriglia_Verifiche)
 
