@@ -57,5 +57,10 @@ Namespace DevComponents.DotNetBar
         ' named by part 007 (Antincendio)
         Public Property WordWrap As Boolean
         Public Property BorderColorSchemePart As eColorSchemePart
+        ' The corners one by one (the stand-in draws no rounded corners; kept as set).
+        Public Property CornerTypeTopLeft As eCornerType
+        Public Property CornerTypeTopRight As eCornerType
+        Public Property CornerTypeBottomLeft As eCornerType
+        Public Property CornerTypeBottomRight As eCornerType
     End Class
 End Namespace

@@ -35,11 +35,21 @@ Namespace LibraryEvidenzia
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             Using r As New System.Drawing.Region(New System.Drawing.Rectangle(0, CaptionHeight, Width, Height))
                 For Each s In _spots
-                    r.Exclude(s.AreaSpot)
+                    r.Exclude(s.Area(Me))
                 Next
                 Using b As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(Opacity * 255 \ 100, System.Drawing.Color.Black))
                     e.Graphics.FillRegion(b, r)
                 End Using
+                For Each s In _spots
+                    If String.IsNullOrEmpty(s.Titolo) Then Continue For
+                    Dim p = s.LocationTitolo
+                    Dim f = If(s.FontTitolo, Font)
+                    System.Windows.Forms.TextRenderer.DrawText(e.Graphics, s.Titolo, f, p, System.Drawing.Color.White)
+                    If Not String.IsNullOrEmpty(s.Descrizione) Then
+                        Dim h = System.Windows.Forms.TextRenderer.MeasureText(s.Titolo, f).Height
+                        System.Windows.Forms.TextRenderer.DrawText(e.Graphics, s.Descrizione, If(s.FontDescrizione, Font), New System.Drawing.Point(p.X, p.Y + h), System.Drawing.Color.White)
+                    End If
+                Next
             End Using
         End Sub
 

@@ -358,10 +358,10 @@ Partial Public Class ctrDetrazioni
                             cc.SostituisceScaldaacquaconPDC = False
                             ' The generator list is loaded only when it is not loaded yet.
                             If cc.generatori_XML Is Nothing Then
-                                cc.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                                cc.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                             End If
 
-                            For ig = 0 To cc.generatori_XML.Count - 1
+                            For ig As Integer = 0 To cc.generatori_XML.Count - 1
                                 If cc.generatori_XML(ig).Serve_W Then
                                     Select Case cc.generatori_XML(ig).categoria
                                         Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricAcomputo
@@ -388,10 +388,10 @@ Partial Public Class ctrDetrazioni
                     Dim destinazione = ClGlobal.edificio.CentraliTermiche.Find(scenario.Sostituzioni(i).GUIDCentraleNuova)
 
                     If destinazione.generatori_XML Is Nothing Then
-                        destinazione.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                        destinazione.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                     End If
 
-                    For ig = 0 To destinazione.generatori_XML.Count - 1
+                    For ig As Integer = 0 To destinazione.generatori_XML.Count - 1
                         ' This flag is reset for every generator of the new plant, so after the
                         ' loop it reflects only the generators checked after the last reset.
                         destinazione.SostituisceScaldaacquaconPDC = False

@@ -122,7 +122,7 @@ Namespace BonusFiscali
 
                 For Each cl As TERMOLOG.Archivi.cl_CentraleTermica In ClGlobal.edificio.Get_CentraliTermiche_Attive(ClGlobal.prog, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing)
                     ' Generators are loaded on demand. A central already loaded is not reread.
-                    If cl.generatori_XML Is Nothing Then cl.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                    If cl.generatori_XML Is Nothing Then cl.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                     ' Reset per central so it reflects only this run's generators.
                     cl.SostituisceScaldaacquaconPDC = False
                     For i As Integer = 0 To cl.generatori_XML.Count - 1

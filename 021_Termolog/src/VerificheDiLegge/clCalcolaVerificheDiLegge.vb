@@ -12,7 +12,7 @@ Namespace VerificheDiLegge
     ''' checks (CalcolaVerifiche), reporting the steps on a progress bar and a label when given.
     ''' The checks shared by the sets turn the prepared structures into clElementoVerificato items.
     ''' </summary>
-    Public MustInherit Class clCalcolaVerificheDiLegge
+    Partial Public MustInherit Class clCalcolaVerificheDiLegge
 
         Public Sub New(_progettoCorrente As clProgetto, folder_temp As String, _Edificio As Archivi.Edificio.Edificio)
             Me.ProgettoCorrente = _progettoCorrente

@@ -240,7 +240,7 @@ Public Class clCalcolaVerificheDiLegge_CENED2
             ' Never required in climate zones A and B or for churches. Elsewhere it is required
             ' only when there are internal partitions.
             Select Case ProgettoCorrente.istanzaComune.ZonaClimatica_INDICE
-                Case E_ZONAclimatica.A, E_ZONAclimatica.B
+                Case C_Bin.E_ZonaClimatica.A, C_Bin.E_ZonaClimatica.B
                     _v = False
                 Case Else
 

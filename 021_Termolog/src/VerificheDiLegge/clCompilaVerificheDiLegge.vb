@@ -90,7 +90,7 @@ Public MustInherit Class clCompilaVerificheDiLegge
     ''' case, so an empty string comes back only for values outside the enum. A new member needs a
     ''' case here, or AggiungiRiga_CheckList writes an empty label unless text is passed.
     ''' </summary>
-    Public Shared Function Tabelle_Verifiche_ToString(tabella As E_TABELLE_VERIFICHE, corta As Boolean) As String
+    Public Shared Function Tabelle_Verifiche_ToString(tabella As E_TABELLE_VERIFICHE, Optional corta As Boolean = False) As String
         On Error Resume Next
         Select Case tabella
             Case E_TABELLE_VERIFICHE.Condensa : Return IIf(corta, "Condensa", "Verifiche igrotermiche")

@@ -275,7 +275,7 @@ Public Class ctrAnalisiVerifiche_Base
 
     End Function
 
-    Private Function GetCentrali(Optional GUIDSCENARIO As List(Of String) = Nothing) As cl_CollezioneCentraleTermica
+    Protected Function GetCentrali(Optional GUIDSCENARIO As List(Of String) = Nothing) As cl_CollezioneCentraleTermica
         Dim myCentrali As cl_CollezioneCentraleTermica
 
         If GUIDSCENARIO Is Nothing Then
@@ -290,7 +290,7 @@ Public Class ctrAnalisiVerifiche_Base
         Return myCentrali
     End Function
 
-    Private Function GetCentraliUI(GUIDUI As String, Optional GUIDSCENARIO As List(Of String) = Nothing) As cl_CollezioneCentraleTermica
+    Protected Function GetCentraliUI(GUIDUI As String, Optional GUIDSCENARIO As List(Of String) = Nothing) As cl_CollezioneCentraleTermica
         Dim myCentrali As New cl_CollezioneCentraleTermica
         myCentrali.AddRange(GetCentrali(GUIDSCENARIO).Where(Function(x) x.ServeUI(GUIDUI, ZoneRiscaldate)))
         Return myCentrali

@@ -348,7 +348,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
         On Error Resume Next
         For Each Cen As Archivi.cl_CentraleTermica In leCen
             If Cen.generatori_XML Is Nothing Then
-                Cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                Cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
             End If
             For i As Integer = 0 To Cen.generatori_XML.Count - 1
                 Dim genX As Archivi.clGeneratoreBase_XML = Cen.generatori_XML(i)
@@ -380,7 +380,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
         On Error Resume Next
         For Each Cen As Archivi.cl_CentraleTermica In leCen
             If Cen.generatori_XML Is Nothing Then
-                Cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                Cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
             End If
             For i As Integer = 0 To Cen.generatori_XML.Count - 1
                 Dim genX As Archivi.clGeneratoreBase_XML = Cen.generatori_XML(i)
@@ -521,7 +521,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
                         ' Generator inputs are loaded on demand, since the storage link is read
                         ' from generatori_XML.
                         If cen.generatori_XML Is Nothing Then
-                            cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                            cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                         End If
                         If cen.generatori_XML.Where(Function(x) x.boolHoAccumulo_2013 AndAlso x.GUID_ACCUMULO_2013 = awz.GUID).Count > 0 Then
                             accumulo = awz.Nome

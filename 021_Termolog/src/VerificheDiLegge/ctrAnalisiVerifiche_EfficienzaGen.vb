@@ -294,7 +294,7 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
             If CenTer.Serve_H = False AndAlso CenTer.Serve_SoloW = False Then Continue For
 
             ' Generator input is loaded on demand when the centrale has not read it yet.
-            If CenTer.generatori_XML Is Nothing Then CenTer.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+            If CenTer.generatori_XML Is Nothing Then CenTer.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
             For Each Gen In CenTer.generatori_XML
                 ' While ScenarioCollettivo is Nothing, only generators flagged OggettoIntervento
                 ' count. Otherwise every generator of the centrale is considered.
@@ -319,7 +319,7 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
         For Each CenTer In leCen
             If CenTer.Serve_H = False AndAlso CenTer.Serve_SoloW = False Then Continue For
 
-            If CenTer.generatori_XML Is Nothing Then CenTer.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+            If CenTer.generatori_XML Is Nothing Then CenTer.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
             For Each Gen In CenTer.generatori_XML
                 If Gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
 

@@ -443,7 +443,7 @@ Public Class ctrAnalisiVerifiche_Emilia
             CT = ClGlobal.edificio.CentraliTermiche.Find(elements(1))
             If elements.Count > 2 AndAlso Not CT Is Nothing Then
                 ' Generators are loaded on demand when the plant has not loaded them yet.
-                If CT.generatori_XML Is Nothing Then CT.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                If CT.generatori_XML Is Nothing Then CT.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                 gen = CT.generatori_XML.FindByGUID_XML(elements(2))
             End If
         End If

@@ -404,7 +404,7 @@ Public Class ctrAnalisiVerifiche_Eta
         If InterventoRichiesto() Then Return True
 
         For Each c As cl_CentraleTermica In leCen
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For Each gen As clGeneratoreBase_XML In c.generatori_XML
                 If gen.OggettoIntervento = False Then Continue For
@@ -441,7 +441,7 @@ Public Class ctrAnalisiVerifiche_Eta
 
         For Each c As cl_CentraleTermica In leCen
             ' Loads generator input only when it has not been loaded yet.
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
@@ -481,7 +481,7 @@ Public Class ctrAnalisiVerifiche_Eta
         Dim etaGen As Single = 0
 
         For Each c As cl_CentraleTermica In leCen
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
@@ -956,7 +956,7 @@ Public Class ctrAnalisiVerifiche_Eta
             Dim c As cl_CentraleTermica = leCen.Find_By_GUID_SI_W(solare.GUID_SI_W, "")
             If c Is Nothing Then Continue For
 
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)

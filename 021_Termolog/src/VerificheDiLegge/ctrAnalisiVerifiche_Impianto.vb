@@ -276,7 +276,7 @@ Partial Public Class ctrAnalisiVerifiche_Impianto
             ' Only plants serving heating or domestic hot water alone are considered.
             If cen.Serve_H = False AndAlso cen.Serve_SoloW = False Then Continue For
             ' Generators are read only when the plant has not loaded them yet.
-            If cen.generatori_XML Is Nothing Then cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+            If cen.generatori_XML Is Nothing Then cen.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
             For Each gen As clGeneratoreBase_XML In cen.generatori_XML
                 ' When ScenarioCollettivo is set, every generator counts, not only those that are
                 ' part of the intervention.

@@ -426,7 +426,7 @@ Public Class ctrOpzioniVerifiche_Generatori
 
             ' generatori_XML must be loaded before FindByGUID_XML is used on the generators below.
             If ct.generatori_XML Is Nothing Then
-                ct.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                ct.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
             End If
 
             ' Only the local reference is dropped; the rest of the loop reads the plant through
