@@ -159,7 +159,7 @@ Partial Public Class ctrConfronta_Scenario
         If cmbREN.Visible Then
             Scenario.TipoDiIntervento = getCombo()
         Else
-            Scenario.TipoDiIntervento = TipoDiInterventoREN.Interventi_Senza_REN
+            Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Interventi_Senza_REN
         End If
 
         pModificato = False
@@ -259,23 +259,23 @@ Partial Public Class ctrConfronta_Scenario
         ' other types do nothing here.
         Select Case getCombo()
 
-            Case TipoDiInterventoREN.Componente_Edilizio
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Componente_Edilizio
 
                 SostituzioneDiStrutturaToolStripMenuItem.PerformClick()
 
-            Case TipoDiInterventoREN.Chiusure_Oscuranti
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Chiusure_Oscuranti
 
-            Case TipoDiInterventoREN.Schermature_Mobili
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Schermature_Mobili
 
-            Case TipoDiInterventoREN.Pellicole_Solari
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Pellicole_Solari
 
-            Case TipoDiInterventoREN.Sistemi_BACS
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Sistemi_BACS
 
-            Case TipoDiInterventoREN.Pannelli_Solari
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Pannelli_Solari
 
                 PannelloSolareToolStripMenuItem.PerformClick()
 
-            Case TipoDiInterventoREN.Altro
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Altro
 
         End Select
 

@@ -23,7 +23,7 @@ Partial Public Class ctrDetrazioni
         ' record and the save are still reached after a failed grid fill.
         On Error Resume Next
 
-        Dim errori_termini As New List(Of clErrore)
+        Dim errori_termini As New List(Of RensaTra.Classi.clErrore)
 
         ' Updates stay suspended until EndUpdate below, so the grid is not repainted while
         ' InitGrid and the importer rebuild it.
@@ -113,7 +113,7 @@ Partial Public Class ctrDetrazioni
     Private Sub Verifica_AreaSerramenti()
         On Error Resume Next
 
-        Dim errori_area_serramenti As New List(Of clErrore)
+        Dim errori_area_serramenti As New List(Of RensaTra.Classi.clErrore)
 
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti).Grid.BeginUpdate()
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti).InitGrid()
@@ -140,8 +140,8 @@ Partial Public Class ctrDetrazioni
     Private Sub Verifica_Regionali()
         On Error Resume Next
 
-        Dim errori_emilia_romagna As New List(Of clErrore)
-        Dim errori_piemonte As New List(Of clErrore)
+        Dim errori_emilia_romagna As New List(Of RensaTra.Classi.clErrore)
+        Dim errori_piemonte As New List(Of RensaTra.Classi.clErrore)
 
         ' Both regional grids are suspended and reset before either is filled, and both are
         ' released only after both imports finish.

@@ -67,8 +67,8 @@ Partial Public Class ctrDetrazioni
         PanelAssistenteVirtualeFumetto90.Top = PanelAssistenteVirtuale90.Top - PanelAssistenteVirtualeFumetto90.Height
         lblAssistenteContaNonVer90.BackColor = PanelAssistenteVirtuale90.BackColor
 
-        Tooltip.Tooltip_CreaSuper(PanelAssistenteVirtuale90, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
-        Tooltip.Tooltip_CreaSuper(lblAssistenteContaNonVer90, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
+        Tooltip_CreaSuper(PanelAssistenteVirtuale90, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
+        Tooltip_CreaSuper(lblAssistenteContaNonVer90, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
 
 
         PanelAssistenteVirtuale.Image = gAIa.HelperGAIA.ImmagineGAIA(0)
@@ -81,8 +81,8 @@ Partial Public Class ctrDetrazioni
         PanelAssistenteVirtualeFumetto.Top = PanelAssistenteVirtuale.Top - PanelAssistenteVirtualeFumetto.Height
         lblAssistenteContaNonVer.BackColor = PanelAssistenteVirtuale.BackColor
 
-        Tooltip.Tooltip_CreaSuper(PanelAssistenteVirtuale, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
-        Tooltip.Tooltip_CreaSuper(lblAssistenteContaNonVer, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
+        Tooltip_CreaSuper(PanelAssistenteVirtuale, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
+        Tooltip_CreaSuper(lblAssistenteContaNonVer, "ASSISTENTE VIRTUALE gAIa", "Assistente virtuale ti aiuta a correggere le verifiche non passate", Nothing)
         lblAssistenteContaNonVer.Cursor = Cursors.Hand
         lblAssistenteContaNonVer90.Cursor = Cursors.Hand
 
@@ -296,22 +296,22 @@ Partial Public Class ctrDetrazioni
         ' In L90 mode only the L90 checks, details and options tabs can show. The bonus, caps and
         ' ordinary check tabs are hidden.
         TabValutazione.TabVisible = Not ModalitàL90
-        TabValutazione.SuperTooltip = Tooltip.Tooltip_CreaInfo("BONUS FISCALI", "Visualizza nella tavola interattiva dei bonus a quale bonus accede il tuo intervento", Nothing)
+        TabValutazione.SuperTooltip = Tooltip_CreaInfo("BONUS FISCALI", "Visualizza nella tavola interattiva dei bonus a quale bonus accede il tuo intervento", Nothing)
 
         TabMassimali.TabVisible = Not ModalitàL90 AndAlso Not prog.SoloBonusFiscali
-        TabMassimali.SuperTooltip = Tooltip.Tooltip_CreaInfo("MASSIMALI DI SPESA", "Visualizza il quadro riepilogativo dei massimali di spesa per gli incentivi fiscali", Nothing)
+        TabMassimali.SuperTooltip = Tooltip_CreaInfo("MASSIMALI DI SPESA", "Visualizza il quadro riepilogativo dei massimali di spesa per gli incentivi fiscali", Nothing)
 
         TabVerifiche.TabVisible = Not ModalitàL90
-        TabVerifiche.SuperTooltip = Tooltip.Tooltip_CreaInfo("VERIFICHE", "Visualizza l’esito delle verifiche di legge previste per il tuo intervento", Nothing)
+        TabVerifiche.SuperTooltip = Tooltip_CreaInfo("VERIFICHE", "Visualizza l’esito delle verifiche di legge previste per il tuo intervento", Nothing)
         TabVerifiche90.TabVisible = ModalitàL90
-        TabVerifiche90.SuperTooltip = Tooltip.Tooltip_CreaInfo("VERIFICHE", "Visualizza l’esito delle verifiche di legge previste per il tuo intervento", Nothing)
+        TabVerifiche90.SuperTooltip = Tooltip_CreaInfo("VERIFICHE", "Visualizza l’esito delle verifiche di legge previste per il tuo intervento", Nothing)
 
         ' Details are shown only for Superbonus projects or in L90 mode.
         TabDettagli.TabVisible = prog.SuperBonus OrElse ModalitàL90
-        TabDettagli.SuperTooltip = Tooltip.Tooltip_CreaInfo("RISULTATI DI CALCOLO", "Visualizza i principali risultati di calcolo del tuo intervento", Nothing)
+        TabDettagli.SuperTooltip = Tooltip_CreaInfo("RISULTATI DI CALCOLO", "Visualizza i principali risultati di calcolo del tuo intervento", Nothing)
 
         TabOpzioni.TabVisible = Not prog.SoloBonusFiscali
-        TabOpzioni.SuperTooltip = Tooltip.Tooltip_CreaInfo("CONFIGURA LE VERIFICHE", "Imposta il tipo di verifica e gestisci gli elementi di involucro e di impianto da sottoporre a verifica", Nothing)
+        TabOpzioni.SuperTooltip = Tooltip_CreaInfo("CONFIGURA LE VERIFICHE", "Imposta il tipo di verifica e gestisci gli elementi di involucro e di impianto da sottoporre a verifica", Nothing)
 
 
         PanelScenario.Visible = False

@@ -58,10 +58,10 @@ Partial Public Class ctrDetrazioni
         ' Every collection is reset with a null id list before any flag is set. The calls at the
         ' end pass only the ids gathered below, so an element left out of every substitution stays
         ' unflagged.
-        Elementi.clCollezioneFinestre.SettaVerifiche(nomeDB, False, True, Nothing)
-        Elementi.clCollezioneOpache.SettaVerifiche(nomeDB, False, Nothing)
-        Elementi.clCollezionePrecalcolate.SettaVerifiche(nomeDB, False, Nothing)
-        Elementi.clCollezionePavimenti.SettaVerifiche(nomeDB, False, Nothing)
+        Archivi.Elementi.clCollezioneFinestre.SettaVerifiche(nomeDB, False, True, Nothing)
+        Archivi.Elementi.clCollezioneOpache.SettaVerifiche(nomeDB, False, Nothing)
+        Archivi.Elementi.clCollezionePrecalcolate.SettaVerifiche(nomeDB, False, Nothing)
+        Archivi.Elementi.clCollezionePavimenti.SettaVerifiche(nomeDB, False, Nothing)
 
         Dim idsFin, idsOp, idsPre, idsPav As New List(Of Integer)
         Dim idsFinGgl As New List(Of Integer)
@@ -181,15 +181,15 @@ Partial Public Class ctrDetrazioni
         ' One whole-building action of any of the three kinds overrides every partial list and
         ' flags all windows.
         If forzatuGGL OrElse forzatuModelloInvernoUI OrElse forzatuModelloOper Then
-            Elementi.clCollezioneFinestre.SettaVerificaGgl(nomeDB, True, Nothing)
+            Archivi.Elementi.clCollezioneFinestre.SettaVerificaGgl(nomeDB, True, Nothing)
         Else
-            If idsFinGgl.Count > 0 Then Elementi.clCollezioneFinestre.SettaVerificaGgl(nomeDB, True, idsFinGgl)
+            If idsFinGgl.Count > 0 Then Archivi.Elementi.clCollezioneFinestre.SettaVerificaGgl(nomeDB, True, idsFinGgl)
         End If
 
-        If idsFin.Count > 0 Then Elementi.clCollezioneFinestre.SettaVerifiche(nomeDB, True, True, idsFin)
-        If idsOp.Count > 0 Then Elementi.clCollezioneOpache.SettaVerifiche(nomeDB, True, idsOp)
-        If idsPre.Count > 0 Then Elementi.clCollezionePrecalcolate.SettaVerifiche(nomeDB, True, idsPre)
-        If idsPav.Count > 0 Then Elementi.clCollezionePavimenti.SettaVerifiche(nomeDB, True, idsPav)
+        If idsFin.Count > 0 Then Archivi.Elementi.clCollezioneFinestre.SettaVerifiche(nomeDB, True, True, idsFin)
+        If idsOp.Count > 0 Then Archivi.Elementi.clCollezioneOpache.SettaVerifiche(nomeDB, True, idsOp)
+        If idsPre.Count > 0 Then Archivi.Elementi.clCollezionePrecalcolate.SettaVerifiche(nomeDB, True, idsPre)
+        If idsPav.Count > 0 Then Archivi.Elementi.clCollezionePavimenti.SettaVerifiche(nomeDB, True, idsPav)
     End Sub
 
     ''' <summary>
@@ -273,21 +273,21 @@ Partial Public Class ctrDetrazioni
         Next
 
         For Each Kvp In idsFin
-            Elementi.Finestra.SettaUPrima(Kvp.Key, Kvp.Value, nomeDB)
+            Archivi.Elementi.Finestra.SettaUPrima(Kvp.Key, Kvp.Value, nomeDB)
         Next
 
         For Each Kvp In idsOp
-            Elementi.Opaca.SettaUPrima(Kvp.Key, Kvp.Value, nomeDB)
+            Archivi.Elementi.Opaca.SettaUPrima(Kvp.Key, Kvp.Value, nomeDB)
         Next
 
         For Each Kvp In idsPre
             ' Math.Abs turns the negative key back into the precalculated element id. For example,
             ' key -12 writes to element 12.
-            Elementi.Precalcolata.SettaUPrima(Math.Abs(Kvp.Key), Kvp.Value, nomeDB)
+            Archivi.Elementi.Precalcolata.SettaUPrima(Math.Abs(Kvp.Key), Kvp.Value, nomeDB)
         Next
 
         For Each Kvp In idsPav
-            Elementi.Pavimento.SettaUPrima(Kvp.Key, Kvp.Value, nomeDB)
+            Archivi.Elementi.Pavimento.SettaUPrima(Kvp.Key, Kvp.Value, nomeDB)
         Next
 
     End Sub
@@ -322,7 +322,7 @@ Partial Public Class ctrDetrazioni
                 ' Sostituzioni_Carica flags differ between this case and the deductions case.
                 If prog.SuperBonusProgettista = False Then Sostituzioni_Carica(True, True, False, False, False, False)
 
-                Using F As New Termolog.Certificazione.frmUmedia(clDetrazioni.DettagliU_Media_Legge10)
+                Using F As New frmUmedia(clDetrazioni.DettagliU_Media_Legge10)
                     F.Owner = ParentForm
                     F.VerificaPerDetrazioni = False
 
@@ -354,7 +354,7 @@ Partial Public Class ctrDetrazioni
 
                 If prog.SuperBonusProgettista = False Then Sostituzioni_Carica(True, False, True, False, False, False)
 
-                Using F As New Certificazione.frmUmedia(clDetrazioni.DettagliU_Media_Detrazioni)
+                Using F As New frmUmedia(clDetrazioni.DettagliU_Media_Detrazioni)
                     F.Owner = me.ParentForm
                     F.VerificaPerDetrazioni = True
                     F.ShowDialog()
@@ -391,7 +391,7 @@ Partial Public Class ctrDetrazioni
             Case Termolog.VerificheDiLegge.clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Strutture
 
                 ' Passing Nothing lets the dialog work without precomputed details.
-                Using F As New Termolog.Certificazione.frmUmedia(Nothing)
+                Using F As New frmUmedia(Nothing)
                     F.Owner = ParentForm
                     F.VerificaPerDetrazioni = False
                     F.ShowDialog()

@@ -1102,23 +1102,23 @@ Public Class ctrCAM
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013 Then
                 ' Any class ranked after B in the efficiency enum fails. Each service is checked
                 ' only when the building has that system.
-                If Output.ClasseH > Archivi.BACS.BACS_classiefficenza.B Then errori.Add($"{My.Resources.Riscaldamento}: classe efficienza {Output.ClasseH.ToString}")
+                If Output.ClasseH > Archivi.BACS.BACS.E_CLASSE_BACS.B Then errori.Add($"{My.Resources.Riscaldamento}: classe efficienza {Output.ClasseH.ToString}")
             End If
 
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 Then
-                If Output.ClasseW > Archivi.BACS.BACS_classiefficenza.B Then errori.Add($"{My.Resources.Acqua_calda_sanitaria}: classe efficienza {Output.ClasseW.ToString}")
+                If Output.ClasseW > Archivi.BACS.BACS.E_CLASSE_BACS.B Then errori.Add($"{My.Resources.Acqua_calda_sanitaria}: classe efficienza {Output.ClasseW.ToString}")
             End If
 
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 Then
-                If Output.ClasseC > Archivi.BACS.BACS_classiefficenza.B Then errori.Add($"{My.Resources.Raffrescamento}: classe efficienza {Output.ClasseC.ToString}")
+                If Output.ClasseC > Archivi.BACS.BACS.E_CLASSE_BACS.B Then errori.Add($"{My.Resources.Raffrescamento}: classe efficienza {Output.ClasseC.ToString}")
             End If
 
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_VENT_2013 Then
-                If Output.ClasseV > Archivi.BACS.BACS_classiefficenza.B Then errori.Add($"{My.Resources.Ventilazione}: classe efficienza {Output.ClasseV.ToString}")
+                If Output.ClasseV > Archivi.BACS.BACS.E_CLASSE_BACS.B Then errori.Add($"{My.Resources.Ventilazione}: classe efficienza {Output.ClasseV.ToString}")
             End If
 
             If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 Then
-                If Output.ClasseL > Archivi.BACS.BACS_classiefficenza.B Then errori.Add($"{My.Resources.Illuminazione}: classe efficienza {Output.ClasseL.ToString}")
+                If Output.ClasseL > Archivi.BACS.BACS.E_CLASSE_BACS.B Then errori.Add($"{My.Resources.Illuminazione}: classe efficienza {Output.ClasseL.ToString}")
             End If
 
             Output = Nothing

@@ -413,13 +413,13 @@ Public Class clWizard_ConfrontaSuperbonus
         precalc.GUID = Guid.NewGuid.ToString
         'codice
         Select Case precalc.Tipo
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                 precalc.Codice = "PAR"
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                 precalc.Codice = "PAV"
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                 precalc.Codice = "COP"
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOLAIO
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOLAIO
                 precalc.Codice = "SOF"
             ' Any unlisted type gets the wall prefix.
             Case Else

@@ -126,7 +126,7 @@ Public Class ctrWizard_ConfrontaSuperbonus
             .TabStripColor.Background = New DevComponents.DotNetBar.Rendering.SuperTabLinearGradientColorTable(CostantiColori.VERDE_CHIARO)
             .TabHorizontalSpacing = 10
             .TabVerticalSpacing = 1
-            .ItemPadding = New DevComponents.DotNetBar.Padding(0)
+            .ItemPadding = New System.Windows.Forms.Padding(0)
             .FixedTabSize = New Drawing.Size(150, 30)
             ' The control is as wide as one fixed tab: 150 px.
             .Width = .FixedTabSize.Width

@@ -52,14 +52,14 @@ Public Class ctrWizard_ConfrontaSuperbonusInterventi
 
         On Error Resume Next
 
-        CheckBoxX1.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.A)
-        CheckBoxX2.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.B)
-        CheckBoxX3.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.C)
-        CheckBoxX4.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.D)
-        CheckBoxX5.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.E)
-        CheckBoxX6.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.F)
-        CheckBoxX7.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.G)
-        CheckBoxX8.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.Item(clWizard_ConfrontaSuperbonus.TipoInterventi.H)
+        CheckBoxX1.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.A)
+        CheckBoxX2.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.B)
+        CheckBoxX3.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.C)
+        CheckBoxX4.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.D)
+        CheckBoxX5.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.E)
+        CheckBoxX6.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.F)
+        CheckBoxX7.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.G)
+        CheckBoxX8.Checked = ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.InterventoSelezionato(clWizard_ConfrontaSuperbonus.TipoInterventi.H)
 
     End Sub
 

@@ -64,6 +64,14 @@ Namespace VerificheDiLegge
             End Get
         End Property
 
+        ''' <summary>
+        ''' The dispersions of the certification: of the whole building, or of the unit.
+        ''' </summary>
+        Protected Function GetDispersioni() As Archivi.Edificio.clCollezioneDispersioni_11300
+            If ZR Is Nothing Then Return Nothing
+            Return ZR.GetDispersioni(If(InteroEdificio, "", GUID_Certificazione))
+        End Function
+
 #End Region
 
 #Region " CENTRALI "
@@ -322,6 +330,50 @@ Namespace VerificheDiLegge
 
 #End Region
 
+#Region " EMILIA ROMAGNA "
+
+        ' One item per service the plants serve (heating, hot water): the project's efficiency
+        ' against the reference building's. With intervento_TrasfImpNonGPL only the generators object
+        ' of the intervention count.
+        Private Function CalcolaVerifica_EtaRiferimento(centrali As cl_CollezioneCentraleTermica, intervento_TrasfImpNonGPL As Boolean, ris As clCertificazione_OUTPUT, risRIF As clCertificazione_OUTPUT, nome As String, valoreH As Func(Of clCertificazione_OUTPUT, Double), valoreW As Func(Of clCertificazione_OUTPUT, Double)) As List(Of clElementoVerificato)
+            On Error Resume Next
+            Dim toReturn As New List(Of clElementoVerificato)
+            If ris Is Nothing OrElse risRIF Is Nothing Then Return toReturn
+            Dim gens = Generatori(centrali, intervento_TrasfImpNonGPL)
+            For Each servizio In {ClGlobal.E_SERVIZIO.H, ClGlobal.E_SERVIZIO.W}
+                Dim serve As Boolean = If(servizio = ClGlobal.E_SERVIZIO.H, gens.Any(Function(g) g.Serve_H), gens.Any(Function(g) g.Serve_W))
+                If Not serve Then Continue For
+                Dim valore = If(servizio = ClGlobal.E_SERVIZIO.H, valoreH, valoreW)
+                Dim verifica As New clElementoVerificato
+                verifica.Tag = CStr(CInt(servizio))
+                verifica.Nome = nome & If(servizio = ClGlobal.E_SERVIZIO.H, ",H", ",W")
+                verifica.Descrizione = verifica.Nome
+                verifica.Valore = valore(ris) * 100
+                verifica.Limite = valore(risRIF) * 100
+                verifica.Um = "%"
+                verifica.Verificato = verifica.Valore >= verifica.Limite
+                verifica.VerificaOK = verifica.NotNaN
+                toReturn.Add(verifica)
+            Next
+            Return toReturn
+        End Function
+
+        ''' <summary>
+        ''' The utilisation efficiency (emission, control, distribution) against the reference building's.
+        ''' </summary>
+        Protected Function CalcolaVerifica_EtaU(centrali As cl_CollezioneCentraleTermica, intervento_TrasfImpNonGPL As Boolean, ris As clCertificazione_OUTPUT, risRIF As clCertificazione_OUTPUT) As List(Of clElementoVerificato)
+            Return CalcolaVerifica_EtaRiferimento(centrali, intervento_TrasfImpNonGPL, ris, risRIF, "ηu", Function(r) r.Eta_g_d_H, Function(r) r.Eta_g_d_W)
+        End Function
+
+        ''' <summary>
+        ''' The generation efficiency against the reference building's.
+        ''' </summary>
+        Protected Function CalcolaVerifica_EtaGn(centrali As cl_CollezioneCentraleTermica, intervento_TrasfImpNonGPL As Boolean, ris As clCertificazione_OUTPUT, risRIF As clCertificazione_OUTPUT) As List(Of clElementoVerificato)
+            Return CalcolaVerifica_EtaRiferimento(centrali, intervento_TrasfImpNonGPL, ris, risRIF, "ηgn", Function(r) r.Eta_g_gn_H, Function(r) r.Eta_g_gn_W)
+        End Function
+
+#End Region
+
 #Region " CONDENSA E MUFFA "
 
         ' One item per opaque structure: failing when the condensation flag of the structure is set.
@@ -391,14 +443,25 @@ Namespace VerificheDiLegge
         ''' <summary>
         ''' The transmittance of each structure under the Milano building rules.
         ''' </summary>
-        Protected Function CalcolaVerifica_TrasmittanzaMilano() As List(Of clElementoVerificato)
+        Protected Function CalcolaVerifica_TrasmittanzaMilano() As List(Of clElementoVerificatoValorePrima)
             On Error Resume Next
-            Dim toReturn As New List(Of clElementoVerificato)
+            Dim toReturn As New List(Of clElementoVerificatoValorePrima)
             If Verifiche_MILANO Is Nothing Then Return toReturn
             For Each lista In {Verifiche_MILANO.VerificaU_Strutture_Verticali_Opache, Verifiche_MILANO.VerificaU_Strutture_Orizzontali_Opache_Pavimento, Verifiche_MILANO.VerificaU_Strutture_Orizzontali_Opache_Copertura, Verifiche_MILANO.VerificaU_Serramenti}
                 If lista Is Nothing Then Continue For
                 For Each s In lista
-                    toReturn.Add(ElementoU(s))
+                    Dim u = ElementoU(s)
+                    Dim verifica As New clElementoVerificatoValorePrima
+                    verifica.Tag = u.Tag
+                    verifica.Nome = u.Nome
+                    verifica.Descrizione = u.Descrizione
+                    verifica.ValorePrima = s.UAnteOperam
+                    verifica.Valore = u.Valore
+                    verifica.Limite = u.Limite
+                    verifica.Um = u.Um
+                    verifica.Verificato = u.Verificato
+                    verifica.VerificaOK = u.VerificaOK
+                    toReturn.Add(verifica)
                 Next
             Next
             Return toReturn

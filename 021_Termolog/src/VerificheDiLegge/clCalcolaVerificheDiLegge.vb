@@ -196,32 +196,41 @@ Namespace VerificheDiLegge
         ''' </summary>
         Protected Function CalcolaVerifica_TrasmittanzaMedia() As List(Of clElementoVerificato)
             On Error Resume Next
-            Dim toReturn As New List(Of clElementoVerificato)
-            If Verifiche_STRUTTURE Is Nothing Then Return toReturn
+            If Verifiche_STRUTTURE Is Nothing Then Return New List(Of clElementoVerificato)
 
             With Verifiche_STRUTTURE
-                Dim medie As New List(Of clElementoVerifica_UMedia) From {
+                Dim medie As New List(Of clElementoVerifica_U) From {
                     .VerificaU_Media_Strutture_Verticali_Opache,
                     .VerificaU_Media_Strutture_Orizzontali_Opache_Pavimento,
                     .VerificaU_Media_Strutture_Orizzontali_Opache_Copertura,
                     .VerificaU_Media_Serramenti}
                 If .VerificaU_Strutture_ChiusureTecniche IsNot Nothing AndAlso .VerificaU_Strutture_ChiusureTecniche.Count > 0 Then medie.Add(.VerificaU_Media_Chiusure)
-
-                For Each uMedia In medie
-                    Dim verifica As New clElementoVerificato
-                    verifica.Tag = .GUID_Certificazione
-                    If uMedia IsNot Nothing Then
-                        verifica.Nome = uMedia.Descrizione
-                        verifica.Descrizione = uMedia.Descrizione
-                        verifica.Valore = uMedia.Ucorretta_dbl
-                        verifica.Limite = uMedia.Ulimite_dbl
-                        verifica.Verificato = Esito(uMedia.Verifica)
-                        verifica.VerificaOK = Verificata(uMedia.Verifica)
-                    End If
-                    verifica.Um = "W/m²K"
-                    toReturn.Add(verifica)
-                Next
+                Return CalcolaVerifica_TrasmittanzaMedia(.GUID_Certificazione, medie)
             End With
+        End Function
+
+        ''' <summary>
+        ''' The mean transmittances given, in their order, each tagged with the certification.
+        ''' </summary>
+        Protected Function CalcolaVerifica_TrasmittanzaMedia(guidCertificazione As String, medie As List(Of clElementoVerifica_U)) As List(Of clElementoVerificato)
+            On Error Resume Next
+            Dim toReturn As New List(Of clElementoVerificato)
+            If medie Is Nothing Then Return toReturn
+
+            For Each uMedia In medie
+                Dim verifica As New clElementoVerificato
+                verifica.Tag = guidCertificazione
+                If uMedia IsNot Nothing Then
+                    verifica.Nome = uMedia.Descrizione
+                    verifica.Descrizione = uMedia.Descrizione
+                    verifica.Valore = uMedia.Ucorretta_dbl
+                    verifica.Limite = uMedia.Ulimite_dbl
+                    verifica.Verificato = Esito(uMedia.Verifica)
+                    verifica.VerificaOK = Verificata(uMedia.Verifica)
+                End If
+                verifica.Um = "W/m²K"
+                toReturn.Add(verifica)
+            Next
 
             Return toReturn
         End Function

@@ -949,7 +949,7 @@ Public Class clCalcolaVerificheDiLegge_90
 
 #Region "EMILIA ROMAGNA"
 
-    Private Function CalcolaVerifica_EtaU() As List(Of clElementoVerificato)
+    Private Overloads Function CalcolaVerifica_EtaU() As List(Of clElementoVerificato)
         On Error Resume Next
 
         Dim collezioneCentraleTermica As cl_CollezioneCentraleTermica
@@ -977,7 +977,7 @@ Public Class clCalcolaVerificheDiLegge_90
 
     End Function
 
-    Private Function CalcolaVerifica_EtaGn() As List(Of clElementoVerificato)
+    Private Overloads Function CalcolaVerifica_EtaGn() As List(Of clElementoVerificato)
         On Error Resume Next
 
         Dim collezioneCentraleTermica As cl_CollezioneCentraleTermica

@@ -286,11 +286,11 @@ Namespace VerificheDiLegge
 			If MotoreOrario Is Nothing OrElse MotoreOrario.output_t Is Nothing Then Return Nothing
 
 			Select Case MotoreOrario.CosaCalcolo
-				Case EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio
+				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio
 					Return CalcolaVerifica_Top_Edificio(decreto2022)
-				Case EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UnitàImmobiliare
+				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UnitàImmobiliare
 					Return CalcolaVerifica_Top_UI(decreto2022, MotoreOrario.GUID_UI)
-				Case EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Zona
+				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Zona
 					If String.IsNullOrEmpty(MotoreOrario.LastGUIDLocale) Then
 						Return CalcolaVerifica_Top_ZR(decreto2022, MotoreOrario.GUIDZona)
 					Else
@@ -714,7 +714,7 @@ Namespace VerificheDiLegge
 			'Aggiungiamo verifica dei componenti che hanno un limite di legge di contenuto minimo riciclato
 			Dim _componentePerVerifica As clElementoVerificatoValorePrima
 
-			Dim Categorie = Elementi.clCollezioneMateriali.GetListaCategorieCAM
+			Dim Categorie = Archivi.Elementi.clCollezioneMateriali.GetListaCategorieCAM
 			For Each categoria In Categorie
 				' Only opaque elements in a CAM category with a minimum recycled content are
 				' listed, one check per element.

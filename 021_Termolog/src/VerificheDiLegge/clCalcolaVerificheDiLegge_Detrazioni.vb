@@ -755,7 +755,7 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
     ''' Unit overload: the mean U of walls, floors, roofs and windows, keyed by the unit's
     ''' certification GUID.
     ''' </summary>
-    Private Function CalcolaVerifica_TrasmittanzaMedia(ByVal v As TERMOLOG.Archivi.ElencoStrutturePerVerifica) As List(Of clElementoVerificato)
+    Private Overloads Function CalcolaVerifica_TrasmittanzaMedia(ByVal v As TERMOLOG.Archivi.ElencoStrutturePerVerifica) As List(Of clElementoVerificato)
 
         On Error Resume Next
 

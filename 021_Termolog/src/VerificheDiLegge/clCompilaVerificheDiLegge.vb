@@ -52,6 +52,24 @@ Public MustInherit Class clCompilaVerificheDiLegge
         Me.New(ClGlobal.prog, ClGlobal.folderTemp, ClGlobal.edificio, _Grid_Verifica)
     End Sub
 
+    ''' <summary>
+    ''' The name of a certification, as the tables title it: the whole building or the unit with
+    ''' that GUID.
+    ''' </summary>
+    Default Public ReadOnly Property Item(GUID_Certificazione As String) As String
+        Get
+            If Edificio Is Nothing OrElse String.IsNullOrEmpty(GUID_Certificazione) OrElse GUID_Certificazione = Edificio.GUID Then Return My.Resources.Intero_edificio
+            Dim ui = Edificio.UnitàImmobiliari.Find(GUID_Certificazione)
+            If ui Is Nothing Then Return My.Resources.Intero_edificio
+            Return ui.Nome
+        End Get
+    End Property
+
+    ''' <summary>The user (building or unit) of a certification, by name.</summary>
+    Protected Function UtenzaCertificazioneCorrente(GUID_Certificazione As String) As String
+        Return Item(GUID_Certificazione)
+    End Function
+
 #Region "ENUM"
     Public Enum E_TABELLE_VERIFICHE As Integer
         Condensa
@@ -286,7 +304,7 @@ Public MustInherit Class clCompilaVerificheDiLegge
     ''' An empty or missing list writes nothing, not even the title. The title is optional, but the
     ''' column header is always written.
     ''' </summary>
-    Protected Sub ScriviTabella_Verifica(verifiche As List(Of clElementoVerificato), titolo As String, Optional commento As String = "", Optional intestazione As String = "")
+    Protected Sub ScriviTabella_Verifica(verifiche As List(Of clElementoVerificato), Optional titolo As String = "", Optional commento As String = "", Optional intestazione As String = "")
         On Error Resume Next
 
         If verifiche Is Nothing OrElse verifiche.Count = 0 Then Exit Sub

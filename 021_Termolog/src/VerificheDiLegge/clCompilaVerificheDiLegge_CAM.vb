@@ -17,7 +17,7 @@ Namespace VerificheDiLegge
         End Sub
 
         Private Const MessaggioCalcoloLocaliOccupati As String = "Il calcolo viene eseguito esclusivamente per i locali modellati graficamente per i quali è stato indicata la regolare occupazione"
-        Sub ScriviVerificheDiLegge(ByVal criterio As CRITERI_CAM, _GUID_Certificazione As String, Optional ByVal progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, Optional ByVal lblStato As Label = Nothing)
+        Overloads Sub ScriviVerificheDiLegge(ByVal criterio As CRITERI_CAM, _GUID_Certificazione As String, Optional ByVal progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, Optional ByVal lblStato As Label = Nothing)
             On Error Resume Next
 
             TipoVerifica = criterio
@@ -33,7 +33,7 @@ Namespace VerificheDiLegge
 
         End Sub
 
-        Sub ScriviVerificheDiLegge(ByVal criterio As CRITERI_CAM, Verifiche As clVerificheLeggeCAM, Optional ByVal progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, Optional ByVal lblStato As Label = Nothing)
+        Overloads Sub ScriviVerificheDiLegge(ByVal criterio As CRITERI_CAM, Verifiche As clVerificheLeggeCAM, Optional ByVal progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, Optional ByVal lblStato As Label = Nothing)
             TipoVerifica = criterio
             IstanzaVerifiche = Verifiche
             GUID_Certificazione = IstanzaVerifiche.GUID_Certificazione
@@ -56,7 +56,7 @@ Namespace VerificheDiLegge
                 IstanzaCalcolo = New clCalcolaVerificheDiLegge_CAM(ProgettoCorrente, FolderTemp, Edificio)
             End If
 
-            IstanzaCalcolo.CalcolaVerificheDiLegge(_GUID_Certificazione, CInt(_GUID_Scenario), Progress Is Nothing, Progress, Stato)
+            IstanzaCalcolo.CalcolaVerificheDiLegge(_GUID_Certificazione, TipoVerifica, Progress Is Nothing, Progress, Stato)
             IstanzaVerifiche = IstanzaCalcolo.VerificheLeggeCAM
         End Sub
 
@@ -211,7 +211,7 @@ Namespace VerificheDiLegge
                 Inerzia = Nothing
             End If
         End Sub
-        Private Sub ScriviVerifica_TrasmittanzaPerTipologia()
+        Private Overloads Sub ScriviVerifica_TrasmittanzaPerTipologia()
             On Error Resume Next
 
             If IstanzaVerifiche.IstanzaVerificheCENED2 IsNot Nothing Then
@@ -224,7 +224,7 @@ Namespace VerificheDiLegge
             End If
 
         End Sub
-        Private Sub ScriviVerifica_HprimoT()
+        Private Overloads Sub ScriviVerifica_HprimoT()
             On Error Resume Next
 
             If IstanzaVerifiche.IstanzaVerificheCENED2 IsNot Nothing Then
@@ -235,7 +235,7 @@ Namespace VerificheDiLegge
                 ScriviVerifica_HprimoT(IstanzaVerifiche.IstanzaVerifiche90.HprimoT)
             End If
         End Sub
-        Private Sub ScriviVerifica_ASolEst_ASupUtile()
+        Private Overloads Sub ScriviVerifica_ASolEst_ASupUtile()
             On Error Resume Next
 
             If IstanzaVerifiche.IstanzaVerificheCENED2 IsNot Nothing Then
@@ -326,7 +326,7 @@ Namespace VerificheDiLegge
                 Eta = Nothing
             End If
         End Sub
-        Private Sub ScriviVerifica_Cip()
+        Private Overloads Sub ScriviVerifica_Cip()
             On Error Resume Next
             If IstanzaVerifiche.IstanzaVerificheCENED2 IsNot Nothing Then
                 ScriviVerifica_Cip(IstanzaVerifiche.IstanzaVerificheCENED2.Cip)

@@ -28,7 +28,7 @@ Namespace VerificheDiLegge
         ''' Takes results that were already computed elsewhere. The certification GUID is read from
         ''' them before the report is written.
         ''' </summary>
-        Public Sub ScriviVerificheDiLegge(ByVal Verifiche As clVerificheLeggeCENED2)
+        Public Overloads Sub ScriviVerificheDiLegge(ByVal Verifiche As clVerificheLeggeCENED2)
             IstanzaVerifiche = Verifiche
             GUID_Certificazione = IstanzaVerifiche.GUID_Certificazione
 

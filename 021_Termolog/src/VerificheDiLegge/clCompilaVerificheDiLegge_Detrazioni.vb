@@ -35,7 +35,7 @@ Namespace VerificheDiLegge
         ''' Resume Next a failed calculation does not stop the writing. If no results were produced,
         ''' ScriviVerifiche writes only the heading and a failed checklist.
         ''' </summary>
-        Public Sub ScriviVerificheDiLegge(verifica As Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE, _GUID_Certificazione As String, Optional _GUID_Scenario As String = "",
+        Public Overloads Sub ScriviVerificheDiLegge(verifica As Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE, _GUID_Certificazione As String, Optional _GUID_Scenario As String = "",
                                           Optional progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, Optional lblStato As Label = Nothing)
             On Error Resume Next
 
@@ -53,7 +53,7 @@ Namespace VerificheDiLegge
         ''' handler, so Verifiche must not be Nothing, because its GUID_Certificazione is read
         ''' first.
         ''' </summary>
-        Public Sub ScriviVerificheDiLegge(verifica As Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE, Verifiche As clVerificheLeggeDetrazioni,
+        Public Overloads Sub ScriviVerificheDiLegge(verifica As Termolog.BonusFiscali.clBonusFiscali.VERIFICHE_DETRAZIONE, Verifiche As clVerificheLeggeDetrazioni,
                                           Optional progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, Optional lblStato As Label = Nothing)
             TipoVerifica = verifica
             IstanzaVerifiche = Verifiche

@@ -496,7 +496,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
         PreparaPontiPerVerifica()
 
         ' Compared in lower case so the category match ignores letter case.
-        Dim categoria As String = Elementi.PonteTermico.E_CATEGORIA_14683.Serramento_porta.GetEnumDescription.ToLower
+        Dim categoria As String = Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.Serramento_porta.GetEnumDescription.ToLower
 
         'Cerco la categoria
         For Each ponteInVerifica In verifica.Ponti
@@ -531,7 +531,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
             With ClGlobal.prog.IstanzaProprieta.gb_Strutture(i)
                 If .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Finestra Then
                     If dispersioni.StrutturaDisperde(.id, .Tipo) Then
-                        If Elementi.Finestra.Verifica_U(.id, NomeDB, connection) Then Return True
+                        If Archivi.Elementi.Finestra.Verifica_U(.id, NomeDB, connection) Then Return True
                     End If
                 End If
             End With
@@ -549,7 +549,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
         'Controllo se ho già acquisito i ponti
         If dictPonti IsNot Nothing Then Exit Sub
 
-        dictPonti = Elementi.clCollezionePontiTermici.ElencoElementi(NomeDB, connection, False)
+        dictPonti = Archivi.Elementi.clCollezionePontiTermici.ElencoElementi(NomeDB, connection, False)
     End Sub
 
     Private Sub SetMessaggio(i As Integer, Optional struttura As String = "", Optional spessore As String = "")
