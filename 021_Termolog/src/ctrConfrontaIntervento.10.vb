@@ -416,7 +416,7 @@ Partial Public Class ctrConfrontaIntervento
             pSostituzione.IdPrima = ListaIdPrima(cmbPrima.SelectedIndex)
         End If
         If cmbDopo.SelectedIndex <> -1 Then
-            pSostituzione.IdDopo = ListaIdPrima(cmbDopo.SelectedIndex)
+            pSostituzione.IdDopo = ListaIdDopo(cmbDopo.SelectedIndex)
         End If
         Strutture_SimulaIntervento()
         Modificato = True
