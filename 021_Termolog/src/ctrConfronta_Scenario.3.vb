@@ -248,14 +248,14 @@ Partial Public Class ctrConfronta_Scenario
         Dim GUID_Zona As String = String.Empty
 
 
-        Dim ZR As New clZonaRiscaldata_11300(prog, folderTemp)
+        Dim ZR As New clZonaRiscaldata_11300(prog, ClGlobal.folderTemp)
 
         For nz As Integer = 1 To prog.IstanzaProprieta.gb_numZone
             With prog.IstanzaProprieta.gb_Zone(nz)
 
                 ' When the building itself is selected, every zone passes this test. Otherwise
                 ' only the zones of the selected unit pass.
-                If edificio.GUID = pGUID_UI_o_EDIFICIO_o_EI OrElse .GUIDUI_ZR = pGUID_UI_o_EDIFICIO_o_EI Then
+                If ClGlobal.edificio.GUID = pGUID_UI_o_EDIFICIO_o_EI OrElse .GUIDUI_ZR = pGUID_UI_o_EDIFICIO_o_EI Then
 
                     ' The measure is tied to the first matching zone only. If no zone matches,
                     ' GUID_Zona stays empty and the measure is still added with Si_puo True.
@@ -508,7 +508,7 @@ Partial Public Class ctrConfronta_Scenario
 
         ' For the whole building every zone gets a schedule measure. For a single unit only the
         ' zones whose GUIDUI_ZR matches that unit do.
-        If edificio.GUID = pGUID_UI_o_EDIFICIO_o_EI Then
+        If ClGlobal.edificio.GUID = pGUID_UI_o_EDIFICIO_o_EI Then
             For nz As Integer = 1 To prog.IstanzaProprieta.gb_numZone
 
                 With prog.IstanzaProprieta.gb_Zone(nz)
@@ -534,7 +534,7 @@ Partial Public Class ctrConfronta_Scenario
             Next
 
         Else
-            Dim UI As UnitàImmobiliare = edificio.GetUnitàImmobiliare(pGUID_UI_o_EDIFICIO_o_EI)
+            Dim UI As UnitàImmobiliare = ClGlobal.edificio.GetUnitàImmobiliare(pGUID_UI_o_EDIFICIO_o_EI)
 
             For nz As Integer = 1 To prog.IstanzaProprieta.gb_numZone
 

@@ -172,7 +172,7 @@ Partial Public Class frmConfronta_Scenario
         btnAggiungiDa.DropDownItems(btnAggiungiDa.DropDownItems.Count - 1).Name = "AA"
         ' Scenarios of the whole building come first, then one group for each unit, each loaded
         ' from its own GUID.
-        Dim GliScenari As New Certificazione.Scenari(edificio.GUID, folderTemp)
+        Dim GliScenari As New Certificazione.Scenari(ClGlobal.edificio.GUID, folderTemp)
         GliScenari.Carica(True, "")
 
         CaricaSostituzioniNelMenu_SingoloScenario(GliScenari, "Intero edificio")

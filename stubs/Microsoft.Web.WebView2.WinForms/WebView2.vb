@@ -70,5 +70,12 @@ Namespace Microsoft.Web.WebView2.WinForms
         Public Function ExecuteScriptAsync(javaScript As String) As Task(Of String)
             Return Task.FromResult("null")
         End Function
+
+        ' A page given as HTML: the stand-in shows the address of the first frame/link it holds (about:blank when none).
+        Public Sub NavigateToString(htmlContent As String)
+            If _core Is Nothing Then EnsureCoreWebView2Async(Nothing)
+            Dim m = System.Text.RegularExpressions.Regex.Match(If(htmlContent, ""), "(?:src|href)\s*=\s*[""']([^""']+)[""']", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            _core.Navigate(If(m.Success, m.Groups(1).Value, "about:blank"))
+        End Sub
     End Class
 End Namespace

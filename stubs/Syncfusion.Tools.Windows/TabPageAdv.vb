@@ -42,6 +42,13 @@ Namespace Syncfusion.Windows.Forms.Tools
             Return Not a.Cancel
         End Function
 
+        ' Closes the page as its close box does: Closing may keep it; else it leaves its tab control and Closed follows.
+        Public Sub Close()
+            If Not ChiedeChiusura() Then Return
+            If Parent IsNot Nothing Then Parent.Controls.Remove(Me)
+            Chiusa()
+        End Sub
+
         Friend Sub Chiusa()
             RaiseEvent Closed(Me, System.EventArgs.Empty)
         End Sub

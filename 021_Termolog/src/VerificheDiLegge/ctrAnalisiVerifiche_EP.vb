@@ -81,7 +81,7 @@ Namespace VerificheDiLegge
     ''' </summary>
     Private ReadOnly Property GUID_UI As String
       Get
-        If cmbUI.SelectedItem Is Nothing Then Return edificio.GUID
+        If cmbUI.SelectedItem Is Nothing Then Return ClGlobal.edificio.GUID
 
         Return DirectCast(cmbUI.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva
       End Get
@@ -229,7 +229,7 @@ Namespace VerificheDiLegge
       Dim uIGUID As String = GUID_UI
       ' For the building itself GetDispersioni is called with an empty key rather than the
       ' building GUID.
-      If uIGUID = edificio.GUID Then
+      If uIGUID = ClGlobal.edificio.GUID Then
         dispersioni = ZoneRiscaldate.GetDispersioni("")
       Else
         dispersioni = ZoneRiscaldate.GetDispersioni(uIGUID)
@@ -241,8 +241,8 @@ Namespace VerificheDiLegge
       ' again.
       If Not VerificaU_Strutture.ContainsKey(uIGUID) Then
         'Eseguo la verifica
-        If uIGUID = edificio.GUID Then
-          VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO, edificio.GUID, ZoneRiscaldate, Nothing))
+        If uIGUID = ClGlobal.edificio.GUID Then
+          VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.EDIFICIO, ClGlobal.edificio.GUID, ZoneRiscaldate, Nothing))
         Else
           VerificaU_Strutture.Add(uIGUID, frmUmedia.Verifica_UMedia(False, True, True, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UNITA_IMMOBILIARE, uIGUID, ZoneRiscaldate.Estrai_Zone_DiUI(uIGUID), Nothing))
         End If

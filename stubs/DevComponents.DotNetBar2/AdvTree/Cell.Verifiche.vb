@@ -4,6 +4,7 @@ Namespace DevComponents.AdvTree
     Partial Public Class Cell
         Public Property CheckBoxVisible As Boolean
         Public Property Enabled As Boolean = True
+        Public Property CheckBoxAlignment As eCellPartAlignment
 
         Public Sub SetChecked(value As Boolean, actionSource As eTreeAction)
             Checked = value
