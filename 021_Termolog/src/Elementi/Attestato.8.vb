@@ -84,7 +84,7 @@ Partial Public Class Attestato
         ' coseDaCalcolare_fittizio starts at the enum's zero value. The same variable then goes to
         ' the certificate builder below.
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(coseDaCalcolare_fittizio)
-        risultati_2013 = New Archivi.Risultati.Stampa.clCertificazionePerStampa("", folderTemp, GUID_UI, False, False, False, False, "", coseDaCalcolare_fittizio)
+        risultati_2013 = New Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_UI, False, False, False, False, "", coseDaCalcolare_fittizio)
 
         'SOSTITUISCO LE VARIABILI DELLA CERTIFICAZIONE NEL DOCUMENTO
         risultati_2013.SostituisciCampiCertificazione(txText, prog)
@@ -99,7 +99,7 @@ Partial Public Class Attestato
 
         'carica le zone della UI ----
         ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(prog, folderTemp, False)
-        ZoneRiscaldate.RetrieveFromDB(, 1, ClGlobal.edificio, GUID_UI)
+        ZoneRiscaldate.RetrieveFromDB(Nothing, 1, ClGlobal.edificio, GUID_UI)
 
         Dim enumeraDati As TXTextControl.TextFieldCollectionBase.TextFieldEnumerator
         Dim campoX As TXTextControl.ApplicationField
@@ -145,15 +145,15 @@ Partial Public Class Attestato
                     campoX.Text = " "
                     ' The blank set above is overwritten here. Only the box for the chosen
                     ' certificate subject gets "X".
-                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.CENSIMENTO Then campoX.Text = "X" Else campoX.Text = " "
+                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO Then campoX.Text = "X" Else campoX.Text = " "
 
                 Case "Aut".ToUpper
                     'nc
                     campoX.Text = " "
-                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.AUTODICHIARAZIONE Then campoX.Text = "X" Else campoX.Text = " "
+                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.UNITA_IMMOBILIARE Then campoX.Text = "X" Else campoX.Text = " "
                 Case "GUP"
                     campoX.Text = ""
-                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.ATTESTATO_GUP Then campoX.Text = "X" Else campoX.Text = " "
+                    If prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.GRUPPO_UNITA Then campoX.Text = "X" Else campoX.Text = " "
 
                 Case "FontiEnergetiche_Consumi".ToUpper
                     campoX.Text = ""
