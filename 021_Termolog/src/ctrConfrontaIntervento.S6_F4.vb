@@ -125,4 +125,11 @@ Partial Public Class ctrConfrontaIntervento
         BACS_Calcola()
     End Sub
 
+    ''' <summary>
+    ''' Shows the measure set in Sostituzione (after it has been given from outside).
+    ''' </summary>
+    Public Sub Aggiorna()
+        Mostra_ScenarioEsistente()
+    End Sub
+
 End Class

@@ -25,7 +25,7 @@ Partial Public Class frmConfronta_Scenario
 
         ' The intervention control is reloaded for this scenario's GUID after its specific
         ' controls are removed.
-        CtrConfrontaIntervento1.New_LOAD(edificio, pGUID_UI_o_EDIFICIO_o_EI, prog, folderTemp, False, False, False, Scenario.GUID)
+        CtrConfrontaIntervento1.New_LOAD(ClGlobal.edificio, pGUID_UI_o_EDIFICIO_o_EI, prog, folderTemp, False, False, False, Scenario.GUID)
 
         ' Every entry is disabled first and only the entries of the selected category are enabled
         ' below, so nothing from a previous category stays active.
@@ -137,7 +137,7 @@ Partial Public Class frmConfronta_Scenario
                 btnNuovo.DropDownItems.Add(RistrutturazioneToolStripMenuItem)
                 ' Centralisation is offered only when heating is not already centralised; it is
                 ' enabled either way but unreachable when it is not in the list.
-                If edificio.CENTRALIZZATO_Riscaldamento = False Then btnNuovo.DropDownItems.Add(CentralizzatoToolStripMenuItem)
+                If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento = False Then btnNuovo.DropDownItems.Add(CentralizzatoToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RistrutturazioneImpiantoToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(AltroProgettoToolStripMenuItem)
                 DemolizioneToolStripMenuItem.Enabled = True
@@ -177,10 +177,10 @@ Partial Public Class frmConfronta_Scenario
 
         CaricaSostituzioniNelMenu_SingoloScenario(GliScenari, "Intero edificio")
 
-        For y = 0 To edificio.UnitàImmobiliari.Count - 1
-            GliScenari = New Certificazione.Scenari(edificio.UnitàImmobiliari(y).GUID, folderTemp)
+        For y = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
+            GliScenari = New Certificazione.Scenari(ClGlobal.edificio.UnitàImmobiliari(y).GUID, folderTemp)
             GliScenari.Carica(True, "")
-            CaricaSostituzioniNelMenu_SingoloScenario(GliScenari, edificio.UnitàImmobiliari(y).Nome)
+            CaricaSostituzioniNelMenu_SingoloScenario(GliScenari, ClGlobal.edificio.UnitàImmobiliari(y).Nome)
         Next
 
         ' More than the two fixed entries means at least one scenario can be copied from.
@@ -490,7 +490,7 @@ Partial Public Class frmConfronta_Scenario
         cmbREN.Tag = ""
         Application.DoEvents()
 
-        CtrConfrontaIntervento1.New_LOAD(edificio, pGUID_UI_o_EDIFICIO_o_EI, prog, folderTemp, False, False, False, Scenario.GUID)
+        CtrConfrontaIntervento1.New_LOAD(ClGlobal.edificio, pGUID_UI_o_EDIFICIO_o_EI, prog, folderTemp, False, False, False, Scenario.GUID)
 
         CtrConfrontaIntervento1.Diagnosi = pDiagnosi
         CtrConfrontaIntervento1.Scenari = Scenari

@@ -456,7 +456,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
         btrxNaN = False
 
         For Each UI In Me.VerificaHprimoT.Verifica_UI
-            For Each zona In UI.Zone
+            For Each zona As VerificaHprimoT.ZR_VerificaHprimoT In UI.Zone
                 For Each dispersione In zona.Dispersioni
                     Select Case dispersione.Tipo
                         Case E_TIPO_STRUTTURA.PARETE, E_TIPO_STRUTTURA.COPERTURA, E_TIPO_STRUTTURA.PAVIMENTO
@@ -505,7 +505,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
         Dim HTLim As Single = Me.VerificaHprimoT.H_Limite
 
         For Each UI In Me.VerificaHprimoT.Verifica_UI
-            For Each zona In UI.Zone
+            For Each zona As VerificaHprimoT.ZR_VerificaHprimoT In UI.Zone
                 For Each dispersione In zona.Dispersioni
                     Select Case dispersione.Tipo
                         Case E_TIPO_STRUTTURA.PARETE, E_TIPO_STRUTTURA.COPERTURA, E_TIPO_STRUTTURA.PAVIMENTO
@@ -545,7 +545,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
         'valore=scambio termico calcolato dei tipi di struttura
         Dim AHstrutturaMaggiore As New Dictionary(Of String, Double)
         For Each UI In Me.VerificaHprimoT.Verifica_UI
-            For Each zona In UI.Zone
+            For Each zona As VerificaHprimoT.ZR_VerificaHprimoT In UI.Zone
                 For Each dispersione In zona.Dispersioni
 
                     Dim tipologia = dispersione.Tipologia
@@ -711,7 +711,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
         On Error Resume Next
 
         For Each UI In Me.VerificaHprimoT.Verifica_UI
-            For Each zona In UI.Zone
+            For Each zona As VerificaHprimoT.ZR_VerificaHprimoT In UI.Zone
                 For Each dispersione In zona.Dispersioni
                     'verifico se la struttura è opaca e in verifica
                     Select Case dispersione.Tipo
