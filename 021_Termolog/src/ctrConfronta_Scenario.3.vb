@@ -74,7 +74,7 @@ Partial Public Class ctrConfronta_Scenario
         Dim Sost As New Sostituzione
         Sost.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
         ' A new GUID gives each measure its own valve file name in the temp folder.
-        Sost.fileValvoleRegolazione = clValvoleRegolazione.CreaNomeFileXML(ClGlobal.folderTemp, Guid.NewGuid.ToString)
+        Sost.fileValvoleRegolazione = clValvoleRegolazione.CreaNomeFileXML(ClGlobal.folderTemp, System.Guid.NewGuid.ToString)
         Scenario.Sostituzioni.Add(Sost)
 
         Mostra()

@@ -650,8 +650,8 @@ Partial Public Class ctrTabConfronta
         ' The scenario's scheduling file is copied to scheduling.xml. Each greened zone then
         ' receives its stored input, and its rooms have their own scheduling turned off.
         If RinverdimentoZonaRiscaldata Then
-            Dim SC As New DIAGNOSI.clSchedulings
-            Dim nomeFile As String = DIAGNOSI.clSchedulings.GetNomeFilePerConfronta(ClGlobal.folderTemp, scenarioDaApplicare.GUID)
+            Dim SC As New Archivi.DIAGNOSI.clSchedulings
+            Dim nomeFile As String = Archivi.DIAGNOSI.clSchedulings.GetNomeFilePerConfronta(ClGlobal.folderTemp, scenarioDaApplicare.GUID)
 
             SC.Load(nomeFile)
             nomeFile = IO.Path.Combine(ClGlobal.folderTemp, "scheduling.xml")
@@ -664,8 +664,8 @@ Partial Public Class ctrTabConfronta
                     If zonaIrrx.GUID = kvp.Key Then
                         'trovata zona da svincolare
                         zonaIrrx.inEN_ISO_DIS_52016 = kvp.Value.Clone
-                        For Each Loc In zonaIrrx.collLocali
-                            Loc.schedulingDiLocale = False
+                        For Each locale In zonaIrrx.collLocali
+                            locale.schedulingDiLocale = False
                         Next
                         zonaIrrx.writeOnDB(connectionDaAprire, nomeFileDatiDb)
                         Exit For

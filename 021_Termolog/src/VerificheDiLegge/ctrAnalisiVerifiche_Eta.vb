@@ -950,10 +950,10 @@ Public Class ctrAnalisiVerifiche_Eta
         On Error Resume Next
 
         '       CASO 2: viene mostrato se il GN è una Pompa che alimenta ACS e se l’utente ha compilato Solare termico ACS.
-        For Each solare In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
-            If solare.boolServoW = False Then Continue For
+        For Each solareTermico In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
+            If solareTermico.boolServoW = False Then Continue For
 
-            Dim c As cl_CentraleTermica = leCen.Find_By_GUID_SI_W(solare.GUID_SI_W, "")
+            Dim c As cl_CentraleTermica = leCen.Find_By_GUID_SI_W(solareTermico.GUID_SI_W, "")
             If c Is Nothing Then Continue For
 
             If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
@@ -968,7 +968,7 @@ Public Class ctrAnalisiVerifiche_Eta
                     End If
                 End With
             Next
-        Next solare
+        Next solareTermico
 
         Return False
     End Function
