@@ -597,10 +597,10 @@ Friend Class ctrSostituzione
         Me.ToolTip1.SetToolTip(pctAnteprimaStrutturaSDF, Archivi.My.Resources.Crea_un_nuovo_elemento)
 
 
-        RibbonControl.initExpandable(Me.ExpandablePanelGeometria, False, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelGeometria, False, False, True)
         ' The geometry and cost panels stay hidden until the first preview reveals them.
         Me.ExpandablePanelGeometria.Visible = False
-        RibbonControl.initExpandable(Me.ExpandablePanelCosti, False, False, True)
+        Strumenti.RibbonControl.initExpandable(Me.ExpandablePanelCosti, False, False, True)
         Me.ExpandablePanelCosti.Visible = False
 
         Select Case Intervento

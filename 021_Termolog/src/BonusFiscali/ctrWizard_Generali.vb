@@ -133,7 +133,7 @@ Friend Class ctrWizard_Generali
     Implements RensaTra.Wizard.IWizardable.Init
         On Error Resume Next
         esci = True
-        Me.BackColor = CostantiColori.GRIGIO_CHIARO
+        Me.BackColor = Strumenti.CostantiColori.GRIGIO_CHIARO
         Me.PanelSinistra.BackColor = Color.White
         Me.PanelSinistra.Padding = New Padding(10, 0, 10, 0)
         Me.PanelSinistra.MinimumSize = New Size(900, 0)
