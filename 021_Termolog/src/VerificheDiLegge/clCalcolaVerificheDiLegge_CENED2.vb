@@ -432,6 +432,26 @@ Public Class clCalcolaVerificheDiLegge_CENED2
     End Sub
 
 
+    ''' <summary>
+    ''' H'T from the CENED output, against its limit; the verdict is the engine's own NZEB check.
+    ''' </summary>
+    Private Function CalcolaVerifica_HprimoT_CENED2(edificioEnergiaQuasiZero As Boolean) As List(Of clElementoVerificato)
+        On Error Resume Next
+        Dim toReturn As New List(Of clElementoVerificato)
+        If pRisCened2 Is Nothing Then Return toReturn
+        Dim e As New clElementoVerificato
+        e.Tag = GUID_Certificazione
+        e.Nome = "H'T"
+        e.Descrizione = "H'T"
+        e.Valore = pRisCened2.h_primo_t
+        e.Limite = pRisCened2.verificheNzeb.h_primo_t_lim
+        e.Um = "W/m²K"
+        e.Verificato = pRisCened2.verificheNzeb.verifica_h_primo_t
+        e.VerificaOK = True
+        toReturn.Add(e)
+        Return toReturn
+    End Function
+
     Private Function CalcolaVerifica_Ep(soloGlobale As Boolean) As List(Of clElementoVerificato)
         On Error Resume Next
 
