@@ -289,7 +289,7 @@ Partial Public Class ctrDetrazioni
                 'Attenzione ClGlobal.edificio è un Fittizio e non può essere usato solo l'UIC UIGENERALE di lavoro
                 Dim GUID_CENED2 As String = CENED20.ClCENED_Plus_2_0.GetLastGUID()
                 IstanzaCalcolo.ZR = Nothing
-                IstanzaCalcolo.CalcolaVerificheDiLegge(GUID_CENED2, Nothing, False, StepProgress.Progress, StepProgress.LabelStato)
+                IstanzaCalcolo.CalcolaVerificheDiLegge(GUID_CENED2, CType(Nothing, Archivi.Certificazione.Scenario), False, StepProgress.Progress, StepProgress.LabelStato)
                 If ClGlobal.prog.SuperBonusProgettista Then
                     'aggiorno classe e indicatori
                     Dim rCert As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Tutto, False)
@@ -301,7 +301,7 @@ Partial Public Class ctrDetrazioni
                 End If
 
             Else
-                IstanzaCalcolo.CalcolaVerificheDiLegge(ClGlobal.edificio.GUID, Nothing, False, StepProgress.Progress, StepProgress.LabelStato)
+                IstanzaCalcolo.CalcolaVerificheDiLegge(ClGlobal.edificio.GUID, CType(Nothing, Archivi.Certificazione.Scenario), False, StepProgress.Progress, StepProgress.LabelStato)
                 If ClGlobal.prog.SuperBonusProgettista Then
                     'aggiorno classe e indicatori
                     pScenarioCollettivo.ValutazioneDetrazioni.DatiInput.ClasseIntervento = clCertificazione_Immagini_Legge90.E_CLASSE_GetDescriptionFromEnum(IstanzaCalcolo.RisultatiCertificazione.Certificazione_Legge90.Classe)
