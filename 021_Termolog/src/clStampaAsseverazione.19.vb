@@ -58,7 +58,7 @@ Partial Public Class clStampaAsseverazione
         If detrazioni Is Nothing Then
             ' Superbonus scenarios read the deduction data saved under the scenario GUID. Every
             ' other type of intervention reads the entry saved under an empty key.
-            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN2 Then
+            If pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO Then
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize(pScenarioSelezionatoDallUtente.GUID)
             Else
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("")
@@ -916,7 +916,7 @@ Partial Public Class clStampaAsseverazione
                 ' The new plant is looked up in ClGlobal.edificio. Its generators are loaded from
                 ' input before generatori_XML is read at 809.
                 Dim centrale_nuova As Archivi.cl_CentraleTermica = Archivi.ClGlobal.edificio.CentraliTermiche.Find(sostituzione_certificato.GUIDCentraleNuova) 'questo diventa nuovo impianto post
-                centrale_nuova.Carica_INPUT_Generatori(Archivi.ClGlobal.edificio, p_prog, foldertemp, Nothing)
+                centrale_nuova.Carica_INPUT_Generatori(Archivi.ClGlobal.edificio, p_prog, foldertemp)
                 For Each gen In centrale_nuova.generatori_XML
 
 
@@ -948,7 +948,7 @@ Partial Public Class clStampaAsseverazione
                             Dim est_cop = Double.MinValue
                             Dim est_eer = Double.MinValue
 
-                            est_cop = pdc.CopGueNominale()
+                            est_cop = pdc.CopGueNominale
                             est_eer = pdc.RAFF_EER(0)
 
 
@@ -1650,7 +1650,7 @@ Partial Public Class clStampaAsseverazione
 
                                 If Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).Dati_Aggiuntivi.InterventoSuperBonus = True Then
 
-                                    If sistema_fv_db.get_ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).GUID) Then
+                                    If sistema_fv_db.ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).GUID) Then
 
                                         superficie_stanze_sup += Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(ii).Superficie_2013
 
@@ -2086,7 +2086,7 @@ Partial Public Class clStampaAsseverazione
                 If Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).Dati_Aggiuntivi.InterventoSuperBonus = True Then
 
 
-                    If Fv_db.get_ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID) Then
+                    If Fv_db.ServeUI(Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID) Then
 
                         superficie_stanze_sup += Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(i).Superficie_2013
 
