@@ -382,7 +382,7 @@ Public Class FrmHprimoT
                             ' Dispersions toward a room inside the same zone, toward a heated
                             ' adjacent building, or with btrx equal to 0 never enter H'T.
                             If dispers.Verso = "Locale interno alla zona" Then Continue For 'in caso celle (riscaldate dalla stessa zona)
-                            If dispers.get_Verso_Edificio_Confinante_Riscaldato(Archivi.ClGlobal.prog) Then Continue For
+                            If dispers.Verso_Edificio_Confinante_Riscaldato(Archivi.ClGlobal.prog) Then Continue For
                             If dispers.OutINV.btrx_Risc_2013 = 0 Then Continue For
 
                             ' Reset on every pass. The multiplier lives on the dispersion object

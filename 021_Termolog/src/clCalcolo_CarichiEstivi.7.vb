@@ -396,8 +396,8 @@ Partial Public Class clCalcolo_CarichiEstivi
                                 ' tappa is 0 when the shutter is up at this hour and 1 when it is
                                 ' down. It depends only on the hour, so every day repeats the same
                                 ' pattern.
-                                Dim tappa As Double = IIf(oSerramento.get_boolTapparellaAlzata(iOra), 0, 1)
-                                If oSerramento.get_boolTapparellaAlzata(iOra) Then
+                                Dim tappa As Double = IIf(oSerramento.boolTapparellaAlzata(iOra), 0, 1)
+                                If oSerramento.boolTapparellaAlzata(iOra) Then
 
                                     If AbilitaTXT Then
                                         sxls.Append("1,")

@@ -209,7 +209,7 @@ Public Class ctrStrutture_Wizard_Serramenti
 
 
             Using msgbox As LogicalMsgBox = New LogicalMsgBox(msg,
-                                         LogicalMsgBox.TipoPulsanti.SiNo)
+                                         LogicalMsgBox.E_TipoBottoni.YESNO)
                 If msgbox.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                     Return True
                 Else

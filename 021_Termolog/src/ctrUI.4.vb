@@ -116,7 +116,7 @@ Partial Public Class ctrUI
         End If
 
         uiTmp.Dati_Aggiuntivi.IdResponsabile = IIf(txtResponsabile.ID = -1, 0, txtResponsabile.ID)
-        uiTmp.Dati_Aggiuntivi.Sopralluoghi = CtrSopralluoghi1.Sopralluoghi()
+        uiTmp.Dati_Aggiuntivi.Sopralluoghi = CtrSopralluoghi1.Sopralluoghi
         uiTmp.Interventi = CtrInterventi1.Interventi
         uiTmp.BeneficiariBonus = CtrBeneficiari1.Beneficiari
 

@@ -191,7 +191,7 @@ Public Class frmFabbisogni
         btnEsportaXLS.Text = ""
         btnStampa.Text = ""
 
-        TERMOLOG.Strumenti.init_Form_SistemaRibbonBar(RibbonBarMain)
+        TERMOLOG.Strumenti.Programma.init_Form_SistemaRibbonBar(RibbonBarMain)
 
         StepProgress.Dock = DockStyle.Fill
         StepProgress.Visible = False

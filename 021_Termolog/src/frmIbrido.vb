@@ -416,12 +416,12 @@ Partial Public Class frmIbrido
 
             Select Case oGen.SistemaGenerazione
                 ' A fossil generator goes only to the heating backup combo.
-                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.GASCOMBUSTIBILEFOSSILE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.GASCOMBUSTIBILEFOSSILE
                     If cmbRisc_IdronicoRisc.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbRisc_IdronicoRisc)
 
                 ' A heat pump is offered to every enabled heat-pump combo. Only the combo whose
                 ' radio is checked accepts it.
-                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
                     If cmbPDC1Rev.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbPDC1Rev)
                     If cmbPDC2Rev.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbPDC2Rev)
 

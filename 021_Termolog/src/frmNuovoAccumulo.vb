@@ -72,7 +72,7 @@ Public Class frmNuovoAccumulo
                     ' Generators are loaded only on first use, when generatori_XML is still
                     ' Nothing.
                     If c.generatori_XML Is Nothing Then
-                        c.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                        c.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
                     End If
                     For Each g As clGeneratoreBase_XML In c.generatori_XML
                         ' Any electric generator in the plant rejects the tank, whichever

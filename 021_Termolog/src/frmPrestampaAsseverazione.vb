@@ -950,7 +950,7 @@ Public Class frmPrestampaAsseverazione
                 IO.File.Delete(fileDoc)
             End If
 
-            PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(fileDoc, p_prog.L10_stampa_PontiFEMInt, Nothing, Nothing, LPT)
+            Archivi.PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(fileDoc, p_prog.L10_stampa_PontiFEMInt, Nothing, Nothing, LPT)
 
             GestoreSyncfusion.AccodaFile(MYDOC, fileDoc, True)
         End If

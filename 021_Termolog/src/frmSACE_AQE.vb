@@ -258,7 +258,7 @@ Public Class frmSACE_AQE
                 ' Generators are loaded only on first use, since generators_XML is read right
                 ' after.
                 If TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML Is Nothing Then
-                    TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).Carica_INPUT_Generatori(TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp, Nothing)
+                    TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).Carica_INPUT_Generatori(TERMOLOG.Archivi.ClGlobal.edificio, TERMOLOG.Archivi.ClGlobal.prog, TERMOLOG.Archivi.ClGlobal.folderTemp)
                 End If
 
                 For j = 0 To TERMOLOG.Archivi.ClGlobal.edificio.CentraliTermiche(i).generatori_XML.Count - 1

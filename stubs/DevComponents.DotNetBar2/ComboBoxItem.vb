@@ -101,5 +101,8 @@ Namespace DevComponents.DotNetBar
             Me.New()
             Me.Name = name
         End Sub
+
+        ' Where the item sits in its bar (021's surface panel sets it).
+        Public Property ItemAlignment As eItemAlignment
     End Class
 End Namespace

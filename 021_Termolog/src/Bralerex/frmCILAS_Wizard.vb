@@ -460,7 +460,7 @@ Public Class frmCILAS_Wizard
         End If
 
 
-        pCilas.Bralerex = True
+        pCilas.Termolog = True
 
         pCilas.salva(nfCilas)
 

@@ -2213,7 +2213,7 @@ Namespace Elementi
                                 ' Transmission is summed over every dispersion of every room,
                                 ' using outPRO_H.Fi also for glazed rows, the same way as the
                                 ' totals of chapter 1.
-                                For Each LOC In ZR.collLocali
+                                For Each LOC As Archivi.Edificio.clLocale_11300 In ZR.collLocali
                                     Totale_FIv_zona += LOC.outPRO_H.Fi_v
                                     Totale_FIrh_zona += LOC.outPRO_H.Fi_rh
 

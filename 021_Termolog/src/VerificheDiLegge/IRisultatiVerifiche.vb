@@ -10,6 +10,8 @@ Namespace VerificheDiLegge
         Sub Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE, stato As TERMOLOG.BonusFiscali.clBonusFiscali.STATO_VERIFICA, Optional note As String = "")
         Sub SalvaGriglia(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE)
         Sub CaricaGriglia(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE, Optional guidScenario As String = "")
+        ''' <summary>The grid of a table (Bralerex/BonusFiscali/CtrDetrazioni writes the checks into it through the panel).</summary>
+        Default ReadOnly Property Grid_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche
     End Interface
 
 End Namespace

@@ -52,7 +52,7 @@ Partial Public Class ctrRisultatiVerifiche
     ''' Grid_Verifica and GridControl_Verifica must list the same checks. Any check not listed here,
     ''' Rinnovabili included, yields Nothing.
     ''' </summary>
-    Public ReadOnly Property Grid_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche
+    Public ReadOnly Property Grid_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche Implements IRisultatiVerifiche.Grid_Verifica
         Get
             Select Case verifica
                 Case clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Congruità : Return Grid_Verifica_Congruità

@@ -176,7 +176,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
     <Browsable(False)>
     <Description("Ritorna la griglia di tipo E_TABELLE_VERIFICHE.")>
     <DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-    ReadOnly Property Griglia_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche
+    ReadOnly Property Griglia_Verifica(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE) As clGriglia_Verifiche Implements IRisultatiVerifiche.Grid_Verifica
         Get
             If ListaGriglieVerifiche Is Nothing Then ListaGriglieVerifiche = New Dictionary(Of clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE, clGriglia_Verifiche)
 
