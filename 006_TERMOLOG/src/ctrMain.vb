@@ -278,7 +278,7 @@ Public Class ctrMain
             ' Acustilog and AvviaCiC skip every licence check and go straight to the questions or
             ' the launch.
             Case TipoIntervento.Acustilog,
-                TipoIntervento.AvviaCiC
+                TipoIntervento.Cic
 
             Case Else
 
@@ -398,7 +398,7 @@ Public Class ctrMain
 
                     AvviaModuloWizard(Strumenti.Moduli.Modulo.Handicap)
 
-                Case TipoIntervento.PontiTermici
+                Case TipoIntervento.Ponti
 
                     Select Case (clWizardone.DatiWizard.Domanda)
 
@@ -558,7 +558,7 @@ Public Class ctrMain
 
                     AvviaModuloWizard(Strumenti.Moduli.Modulo.Errori)
 
-                Case TipoIntervento.AvviaCiC
+                Case TipoIntervento.Cic
                     If Get_VideoCic() Then
                         Using frmCic As New Archivi.frmVideoCic()
                             frmCic.ShowDialog()

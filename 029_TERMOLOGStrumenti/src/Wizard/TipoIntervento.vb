@@ -18,5 +18,15 @@ Public Enum TipoIntervento
     ' the home window's tiles (006 ctrPiastrelleMain: a missing licence marks these two as new)
     Bypass = 12
     DotazioneAusiliare = 13
+    ' the jobs of the home window's start wizard (006 ctrMain)
+    Acustica = 14
+    Certificatore = 15
+    DOCET = 16
+    Diagnosi_Sanitarie = 17
+    EffettuazioneMisura = 18
+    Errori = 19
+    Handicap = 20
+    Professionisti = 21
+    Termolog = 22
 End Enum
 End Namespace
