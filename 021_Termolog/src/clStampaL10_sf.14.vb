@@ -91,7 +91,7 @@ Partial Public Class clStampaL10_sf
 
             Case Archivi.clProgetto.eDECRETO.legge90_PROVINCIA_TRENTO
         End Select
-        Dim imgTimbro As Image = Nothing
+        Dim imgTimbro As System.Drawing.Image = Nothing
 
         'cerco immagine timbro e la carico
         If dizionarioim.ContainsKey("TIMBRO") Then

@@ -1,15 +1,14 @@
-' Stand-in for Syncfusion.Windows.Forms.Grid.GridCurrentCell (part): the move by direction that 021's SACE editor calls.
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridCurrentCell (continued): a move by n cells in a direction, named by 021's certificate form
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridCurrentCell
-        ''' <summary>Moves the current cell count cells in the given direction (rows for Up/Down, columns for Left/Right).</summary>
-        Public Function InternalMove(direction As GridDirectionType, count As Integer, options As GridSetCurrentCellOptions) As Boolean
+        Public Function InternalMove(direction As GridDirectionType, n As Integer, options As GridSetCurrentCellOptions) As Boolean
             Select Case direction
-                Case GridDirectionType.Left : Return MoveTo(RowIndex, Math.Max(0, ColIndex - count), options)
-                Case GridDirectionType.Right : Return MoveTo(RowIndex, ColIndex + count, options)
-                Case GridDirectionType.Up : Return MoveTo(Math.Max(0, RowIndex - count), ColIndex, options)
-                Case GridDirectionType.Down : Return MoveTo(RowIndex + count, ColIndex, options)
+                Case GridDirectionType.Right : Return MoveTo(RowIndex, ColIndex + n)
+                Case GridDirectionType.Left : Return ColIndex - n >= 0 AndAlso MoveTo(RowIndex, ColIndex - n)
+                Case GridDirectionType.Down : Return MoveTo(RowIndex + n, ColIndex)
+                Case GridDirectionType.Up : Return RowIndex - n >= 0 AndAlso MoveTo(RowIndex - n, ColIndex)
+                Case Else : Return False
             End Select
-            Return False
         End Function
     End Class
 End Namespace

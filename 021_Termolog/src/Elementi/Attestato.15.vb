@@ -12,14 +12,14 @@ Partial Public Class Attestato
     ''' the fields taken from the table row, and saves it back under the same GUID_GEN. Categories
     ''' without a Case branch are left untouched.
     ''' </summary>
-    Private Sub aggiornaDatiGeneratore(ByVal genTabella As IG.TabellaImpiantiRiscJSON, ByVal ignoraCodiceCatasto As Boolean)
+    Private Sub aggiornaDatiGeneratore(ByVal genTabella As TabellaImpiantiRiscJSON, ByVal ignoraCodiceCatasto As Boolean)
         Try
             Select Case genTabella.categoria
 
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_CALORE
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile
                     generatore = New Archivi.clGeneratore_Gas_CombustibileFossile(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO, 2000)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
                     ' Loading has to come before the assignments. Fields this method does not set
                     ' then keep their stored values when SalvaXML writes the file. Loading after
                     ' the assignments would discard them.
@@ -43,10 +43,10 @@ Partial Public Class Attestato
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_BIOMASSA
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_Biomassa
                     generatore = New Archivi.clGeneratore_Biomassa(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -64,7 +64,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.UTA
                     Dim generatore As TERMOLOG.Archivi.clPompaDiCalore
                     generatore = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -80,7 +80,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_COGENERAZIONE
                     Dim generatore As TERMOLOG.Archivi.clCogeneratori
                     generatore = New Archivi.clCogeneratori(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -93,10 +93,10 @@ Partial Public Class Attestato
                     End If
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_TELERISCALDAMENTO
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                     Dim generatore As TERMOLOG.Archivi.clTeleriscaldamento
                     generatore = New Archivi.clTeleriscaldamento(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -112,7 +112,7 @@ Partial Public Class Attestato
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_CORRENTE_ELETTRICA
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica
                     generatore = New Archivi.clGeneratore_EnergiaElettrica(Archivi.ClGlobal.folderTemp,
-                                        genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                        genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
@@ -158,7 +158,7 @@ Partial Public Class Attestato
     ''' updates only the first match. If no GUID matches, nothing changes. The years are copied as
     ''' they are, with no blank check, so an empty year in the row clears the stored one.
     ''' </summary>
-    Private Sub aggiornaDatiTrasporto(ByVal genTabella As IG.TabellaImpiantiRiscJSON)
+    Private Sub aggiornaDatiTrasporto(ByVal genTabella As TabellaImpiantiRiscJSON)
         For i As Integer = 0 To Archivi.ClGlobal.edificio.Trasporto_Ascensori.Count - 1
             If Archivi.ClGlobal.edificio.Trasporto_Ascensori(i).GUID = genTabella.GUID_GEN Then
                 Archivi.ClGlobal.edificio.Trasporto_Ascensori(i).AnnoInstallazione = genTabella.annoInstallazione
@@ -237,11 +237,11 @@ Partial Public Class Attestato
                                 'comuni
                                 If temp.citta_abitazione <> "" Then
                                     temp.Comune_Abitazione = New ComuneSlim
-                                    temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                                    temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                                 End If
                                 If temp.citta_studio <> "" Then
                                     temp.Comune_Studio = New ComuneSlim
-                                    temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                                    temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                                 End If
                                 temp.WriteOnDBSqlce()
                                 id = temp.ID
@@ -257,11 +257,11 @@ Partial Public Class Attestato
                             'comuni
                             If anagrafica.citta_abitazione <> "" Then
                                 anagrafica.Comune_Abitazione = New ComuneSlim
-                                anagrafica.Comune_Abitazione.RetrieveFromDb(anagrafica.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                                anagrafica.Comune_Abitazione.RetrieveFromDbSqlCE(anagrafica.citta_abitazione, Strumenti.Programma.Nome_db)
                             End If
                             If anagrafica.citta_studio <> "" Then
                                 anagrafica.Comune_Studio = New ComuneSlim
-                                anagrafica.Comune_Studio.RetrieveFromDb(anagrafica.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                                anagrafica.Comune_Studio.RetrieveFromDbSqlCE(anagrafica.citta_studio, Strumenti.Programma.Nome_db)
                             End If
                             anagrafica.WriteOnDBSqlce()
                             id = anagrafica.ID
@@ -279,11 +279,11 @@ Partial Public Class Attestato
                         'comuni
                         If temp.citta_abitazione <> "" Then
                             temp.Comune_Abitazione = New ComuneSlim
-                            temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                            temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                         End If
                         If temp.citta_studio <> "" Then
                             temp.Comune_Studio = New ComuneSlim
-                            temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                            temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                         End If
                         temp.WriteOnDBSqlce()
                         id = temp.ID
@@ -301,11 +301,11 @@ Partial Public Class Attestato
                     'comuni
                     If temp.citta_abitazione <> "" Then
                         temp.Comune_Abitazione = New ComuneSlim
-                        temp.Comune_Abitazione.RetrieveFromDb(temp.citta_abitazione, Strumenti.Programma.Nome_db, Nothing)
+                        temp.Comune_Abitazione.RetrieveFromDbSqlCE(temp.citta_abitazione, Strumenti.Programma.Nome_db)
                     End If
                     If temp.citta_studio <> "" Then
                         temp.Comune_Studio = New ComuneSlim
-                        temp.Comune_Studio.RetrieveFromDb(temp.citta_studio, Strumenti.Programma.Nome_db, Nothing)
+                        temp.Comune_Studio.RetrieveFromDbSqlCE(temp.citta_studio, Strumenti.Programma.Nome_db)
                     End If
                     temp.WriteOnDBSqlce()
                     id = temp.ID
