@@ -198,7 +198,7 @@ Public Class clDati
                         If .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.porta Then ' maggio 2020
                             .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.porta
                         Else
-                            .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.opaca
+                            .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                         End If
 
                         If readerStruttura("DoveDisperdo") IsNot System.DBNull.Value Then
@@ -684,7 +684,7 @@ Public Class clDati
                                     .disposizione_Stringa = ""
                             End Select
                         End If
-                        .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata
+                        .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                         ' Only types 0, 1, 2 and 5 count as opaque for the U and Yie ranges;
                         ' types 3, 4 and unmatched values do not.

@@ -231,7 +231,7 @@ Public Class ElencoStrutturePerDetrazione
                     p = GetPrecalcolata(struttura.id)
                     StrutturaTrasmittanzaVerificata = p.siTrasm
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.DISP_AGG_NUM3_14683_2017
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_VS_TERRENO
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                     svt = GetStru_Vs_Terreno(struttura.id)
                     StrutturaTrasmittanzaVerificata = svt.siTrasm
                 Case clProprietaProgetto.E_TIPO_STRUTTURA.DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI

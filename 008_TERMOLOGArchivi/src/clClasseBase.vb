@@ -94,10 +94,6 @@ Imports System.Xml.Serialization
     COMPONENTE_TERMICO = 29
     CORPO_CURVA = 30
     CORPO_SCALDANTE = 31
-    E_COLLEGA = 32
-    E_PROVIENE = 33
-    eCurva = 34
-    eGeneratore = 35
     enuPannello = 36
     ESPANSIONE = 37
     Finestra = 38

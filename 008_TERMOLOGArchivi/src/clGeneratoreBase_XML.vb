@@ -81,11 +81,6 @@ Public Class clGeneratoreBase_XML
 
         GENERATORE_A_BIOMASSA_INTEGRATIVO
         INDEFINITO
-        GENERATORE_DI_CALORE
-        POMPA_DI_CALORE
-        CALDAIA_A_CONDENSAZIONE
-        PDC_ELETTRICA
-        PDC_A_METANO
         ' named by part 012 (heat accounting)
         CALDAIA_A_BASSA_TEMPERATURA = 16
         CALDAIA_IBRIDA = 17

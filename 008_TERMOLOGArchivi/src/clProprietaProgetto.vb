@@ -432,7 +432,6 @@ Public Class clProprietaProgetto
         LINEARE = 14
         PONTEINTERNO = 15
         DISP_AGG_NUM3_14683_2017 = 16
-        STRUTTURA_VS_TERRENO = 17
         DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI = 18
         TRANSMISSION_HEAT_TRANSFER_COEFFICIENT_RESISTANCE = 19
         ZONA_RISCALDATA = 20
@@ -448,7 +447,6 @@ Public Class clProprietaProgetto
         Divisorio_Verticale = 29
         FINESTRATO = 30
         INTERPIANO = 31
-        OPACA = 32
         P_CONT_TERR = 33
         PARETE = 34
         PARETE_ESTERNA = 35
@@ -457,10 +455,7 @@ Public Class clProprietaProgetto
         PAV_CONT_FINESTRA = 38
         PAV_CONT_LOC_NON_RISC_IN_SEMINT = 39
         PAVIMENTO = 40
-        PONTE_TERMICO = 41
         PORTA = 42
-        PRECALCOLATA = 43
-        SERRAMENTO = 44
         SERRAMENTO_VERTICALE = 45
         SOFFITTO = 46
         Superficiale = 47
@@ -470,7 +465,6 @@ Public Class clProprietaProgetto
         ' named by the gbXML importer (016)
         PAV_STRUT = 51
         PORT = 52
-        FIN = 53
         ' named by 021's UNI/TS 11300 calculation
         STRUTTURA_TRASPARENTE_O_OPACA = 54
         L_Disperdente = 55
@@ -482,7 +476,6 @@ Public Class clProprietaProgetto
         ' named by 021's renovation-share check (clCongruitàIntervento)
         MURATURA_VERTICALI = 59
         FINESTRA_VERTICALI = 60
-        OPACA_PRECALCOLATA = 61
         ' named by 021's unheated-zone panel (ctrConfrontaZNR)
         TRANSSOLARE = 62
         SERRAMENTO_DEFAULT = 63

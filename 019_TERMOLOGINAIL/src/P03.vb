@@ -318,7 +318,7 @@ Public Class P03
                 P03_selTipoFluido01.SelectedIndex = 2
             Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GPL
                 P03_selTipoFluido01.SelectedIndex = 5
-            Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIO_COMBUSTIBILE
+            Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE
                 P03_selTipoFluido01.SelectedIndex = 1
             Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.CARBONE
                 P03_selTipoFluido01.SelectedIndex = 7

@@ -231,7 +231,7 @@ Partial Public Class EstesoV5
                         End Select
                 End Select
 
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                 Dim gen_PDC As clPompaDiCalore = CType(gen, clPompaDiCalore)
 

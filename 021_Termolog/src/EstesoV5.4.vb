@@ -92,7 +92,7 @@ Partial Public Class EstesoV5
                 impianti(i).generazione(contatore_geneneratori)(0).Item = New Object(2) {}
                 Select Case centralet.generatori_XML(contatore_geneneratori).categoria
 
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Di_Calore
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         Dim gt As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile = centralet.generatori_XML(contatore_geneneratori)
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.potenzaNominale = gt.Pn(False, False)
                         If gt.Servizio <> TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Scalda_acqua Then
@@ -152,7 +152,7 @@ Partial Public Class EstesoV5
                             d.potenzaAusiliari = gt.PotenzaAusiliariElettrici()
                             impianti(i).generazione(contatore_geneneratori)(0).Item = d
                         End If
-                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Macchina_Frigorifera, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore
+                    Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Macchina_Frigorifera, TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                         Dim gt As TERMOLOG.Archivi.clPompaDiCalore = centralet.generatori_XML(contatore_geneneratori)
                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.potenzaNominale = gt.Pn(False, False)
@@ -382,7 +382,7 @@ Partial Public Class EstesoV5
                         ' output over electric input, e.g. 900 / 300 = 3. It is left unset for a
                         ' month with zero electric input. Macchina_Frigorifera is not in this test
                         ' and takes Etag_gn.
-                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
 
                             If centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j) <> 0 Then
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_out(j) / centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j), 2)
@@ -403,7 +403,7 @@ Partial Public Class EstesoV5
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).perdite = centralett.generatori_CALCOLO(contatore_geneneratori).outW.Ql_gn(j) / 3.6
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).energiaElettrica = centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qaux_gn(j) / 3.6
 
-                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
                                 If centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j) <> 0 Then
                                     impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_out(j) / centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j), 2)
                                 End If
@@ -421,7 +421,7 @@ Partial Public Class EstesoV5
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).perdite = centralett.generatori_CALCOLO(contatore_geneneratori).outC.Ql_gn(j) / 3.6
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).energiaElettrica = centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qaux_gn(j) / 3.6
 
-                                If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                                If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
                                     If centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j) <> 0 Then
                                         impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriMensili(j).efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_out(j) / centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico(j), 2)
                                     End If
@@ -445,7 +445,7 @@ Partial Public Class EstesoV5
                 ' electric input, and it stays 0 unless that input is above zero. Other categories
                 ' take the seasonal Eta_gn.
                 If centralet.Serve_H Or (centralet.Serve_H And centralet.Serve_W) Then
-                    If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                    If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
                         If centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                             impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_out_Stagionale / centralett.generatori_CALCOLO(contatore_geneneratori).outH.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale, 2)
                         End If
@@ -454,7 +454,7 @@ Partial Public Class EstesoV5
                     End If
                 Else
                     If centralet.Serve_SoloW Then
-                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                        If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
                             If centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                                 impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_out_Stagionale / centralett.generatori_CALCOLO(contatore_geneneratori).outW.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale, 2)
                             End If
@@ -463,7 +463,7 @@ Partial Public Class EstesoV5
                         End If
                     Else
                         If centralet.Serve_C Then
-                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
+                            If centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or centralet.generatori_XML(contatore_geneneratori).categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Elettrico Then
                                 If centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale > 0 Then
                                     impianti(i).generazione(contatore_geneneratori)(0).datiGeneratore.risultati.valoriAnnuali.efficienza = GetCampoRound(centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_out_Stagionale / centralett.generatori_CALCOLO(contatore_geneneratori).outC.Qgn_in_PompaElettrica_o_GeneratoreElettrico_Stagionale, 2)
                                 End If

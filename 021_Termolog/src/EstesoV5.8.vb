@@ -69,7 +69,7 @@ Partial Public Class EstesoV5
                 confineambienteclimatizzato.superficieVetrata(ivetrata).idAmbienteConfinante = "Ambienti Climatizzati " & codZonaAdiacente
                 ivetrata += 1
             ' Transparent structures are read as Opaca records and exported as opaque surfaces.
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.Trasparente
                 ' Opaque and precalculated elements share superficieOpaca and the iopaca counter.
                 ReDim Preserve confineambienteclimatizzato.superficieOpaca(iopaca)
                 confineambienteclimatizzato.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteClimatizzatoSuperficieOpaca

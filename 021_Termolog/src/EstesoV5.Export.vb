@@ -11,7 +11,7 @@ Partial Public Class EstesoV5
         On Error Resume Next
         ' A nonzero U counts as true, so dispersions with zero transmittance are dropped, except
         ' thermal bridges, which are kept whatever their U.
-        If disp.U OrElse disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
+        If disp.U OrElse disp.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             Select Case disp.tipoStrutt
                 Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_VERTICALE,
                      TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PAVIMENTO
@@ -53,7 +53,7 @@ Partial Public Class EstesoV5
                     iopaca += 1
 
 
-                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     Dim ric As New PonteTermico
                     ric.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False, Nothing)
                     ' Bridges keep their own counter, iponte, separate from the opaque surfaces.
@@ -93,7 +93,7 @@ Partial Public Class EstesoV5
                     iponte += 1
 
                 ' Windows produce no ground entry, and neither counter moves.
-                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
             End Select
         End If
@@ -140,7 +140,7 @@ Partial Public Class EstesoV5
                 trasmissione.confineInterno(iopaca).capacitaTermica = GetCampoRound(outinv.C, 4)
                 iopaca += 1
 
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 ReDim Preserve trasmissione.confineInterno(iopaca)
                 trasmissione.confineInterno(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneSuperficieOpaca
                 Dim ric As New Precalcolata

@@ -305,7 +305,7 @@ Public Class FrmHprimoT
             For Each zR As clZonaRiscaldata_11300 In ZoneRiscaldate
                 For Each locale As clLocale_11300 In zR.collLocali
                     For Each d As clDispersione_11300 In locale.collDispersioni
-                        If d.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then Continue For
+                        If d.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Continue For
                         If String.IsNullOrEmpty(d.GUIDStrutturaAssociata) Then Continue For
 
                         ' The cache key is type plus ID, so each structure is fetched from the
@@ -402,7 +402,7 @@ Public Class FrmHprimoT
                             If prog_EsisteInterventoNonCoinvolgenteInvolucro OrElse (Not ST Is Nothing AndAlso ST.boolxHprimoT) Then
                                 Dim VH_D As New VerificaHprimoT.Disp_VerificaHprimoT(dispers, ST)
                                 If Not prog_EsisteInterventoNonCoinvolgenteInvolucro Then
-                                    If dispers.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
+                                    If dispers.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
 
 
                                         If String.IsNullOrEmpty(dispers.GUIDStrutturaAssociata) Then
@@ -780,7 +780,7 @@ Public Class FrmHprimoT
         GridControlRisultati(nRiga, E_COLONNA.Anetta).Text = Format(disp.AreaNetta, "#,##0.00")
         ' Thermal bridges have no net area; the cell becomes String so "-" is not read as a
         ' number.
-        If disp.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
+        If disp.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
             GridControlRisultati(nRiga, E_COLONNA.Anetta).CellValueType = GetType(String)
             GridControlRisultati(nRiga, E_COLONNA.Anetta).Text = "-"
         End If

@@ -511,7 +511,7 @@ Partial Public Class FrmStampaAutomatica
 
 
 			For k = 1 To p_prog.IstanzaProprieta.gb_numStrutture
-				If p_prog.IstanzaProprieta.gb_Strutture(k).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
+				If p_prog.IstanzaProprieta.gb_Strutture(k).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
 					If p_prog.IstanzaProprieta.gb_Strutture(k).utilizzata Then
 						Dim myPonte As PonteTermico = Nothing
 

@@ -393,7 +393,7 @@ Partial Public Class FrmStampaAutomatica
                             ' category go to SostituisciCampi_POMPA_C. Every other generator
                             ' category is skipped with no output.
                             Select Case CT.generatori_XML(i).categoria
-                                Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE,
+                                Case TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE,
                                         TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PANNELLO_RADIANTE_O_STRUTTURA_ALTA_INERZIA_TERMICA
                                     SostituisciCampi_POMPA_C(risultati_2013, CT.generatori_XML(i), info_gen_CALCOLO)
                             End Select

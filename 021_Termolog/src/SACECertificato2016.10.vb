@@ -156,7 +156,7 @@ Partial Public Class SACECertificato2016
                 For idm As Integer = 0 To 11
                 Next
                 iopaca = iopaca + 1
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 ReDim Preserve confineAmbienteNonClimatizzato.superficieOpaca(iopaca)
                 confineAmbienteNonClimatizzato.superficieOpaca(iopaca) = New SACE2016.Cert2016DatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineAmbienteNonClimatizzatoSuperficieOpaca
                 Dim pre As New Archivi.Elementi.Precalcolata
@@ -205,7 +205,7 @@ Partial Public Class SACECertificato2016
                 For idm As Integer = 0 To 11
                 Next
                 iopaca = iopaca + 1
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 Dim pt As New Archivi.Elementi.PonteTermico
                 pt.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False, Nothing)
 

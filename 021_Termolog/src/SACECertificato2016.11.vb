@@ -88,7 +88,7 @@ Partial Public Class SACECertificato2016
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia : .IDSistemaDiGenerazione = 19
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.camino : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 20
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 20
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 21
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.biomasse : .IDSistemaDiGenerazione = 24
 
@@ -338,7 +338,7 @@ Partial Public Class SACECertificato2016
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia : .IDSistemaDiGenerazione = 29
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.camino : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 30
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 30
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 31
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.biomasse : .IDSistemaDiGenerazione = 33
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.stufa_pellet : .IDSistemaDiGenerazione = 35
@@ -537,7 +537,7 @@ Partial Public Class SACECertificato2016
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaia : .IDSistemaDiGenerazione = 36
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.camino : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 37
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 37
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 38
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.biomasse : .IDSistemaDiGenerazione = 40
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.stufa_pellet : .IDSistemaDiGenerazione = 1
@@ -782,7 +782,7 @@ Partial Public Class SACECertificato2016
                     ' specified.
                     Select Case cen.generatori_XML(ngen).categoria
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.generico_alta_efficienza : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 26
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 26
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.sottocentrale : .IDSistemaDiGenerazione = 26
 
                     End Select

@@ -68,7 +68,7 @@ Partial Public Class SACECertificato2016
                 ' The caller's counter advances only after an entry has been written, so the
                 ' next surface goes into the next slot.
                 iopaca = iopaca + 1
-            Case disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Dim p As New Archivi.Elementi.Precalcolata()
                 p.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, Nothing)
                 trasmissione.confineInterno(iopaca).StrutturaChiusuraOpaca = New typeStrutturaChiusuraOpaca()

@@ -187,7 +187,7 @@ Partial Public Class SACECertificato2016
                 confineambienteclimatizzato.superficieOpaca(iopaca).idAmbienteConfinante = "Ambienti Climatizzati " & idlcondizionato
                 iopaca += 1
             ' Thermal bridges go to their own PonteTermico array, counted by iponte.
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 Dim tml As New TERMOLOG.Archivi.Elementi.PonteTermico
                 tml.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False, Nothing)
                 ReDim Preserve confineambienteclimatizzato.PonteTermico(iponte)

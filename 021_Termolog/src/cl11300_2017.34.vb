@@ -243,7 +243,7 @@ Partial Public Class cl11300_2017
 
         For Each CT As TERMOLOG.Archivi.cl_CentraleTermica In CentraliTermiche
             If CT.generatori_DB.UsoCategoria(TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) Or
-                CT.generatori_DB.UsoCategoria(TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE) Then
+                CT.generatori_DB.UsoCategoria(TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE) Then
                 relazione.AppendLine("Centrale termica: " & CT.Nome & " - Servizio: " & CT.Servizio_Stringa)
                 relazione.AppendLine(Epix5_genCALCOLO_Qos_POMPE(TERMOLOG.cl11300_2017.E_CONTROLLO_QOS.POMPA_NORMALE, CT))
             End If
@@ -297,7 +297,7 @@ Partial Public Class cl11300_2017
 
         ' Example: 800 / 0.9 gives 888.9.
         genCALCOLO_OUT.Qgn_in(nMese) = genCALCOLO_OUT.Qgn_out(nMese) / P_EtaGn
-        If gen_XML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_A_METANO Then
+        If gen_XML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
             ' Gas heat pumps also get thermal and electric inputs from fixed divisors, independent
             ' of P_EtaGn. Example: 800 gives 1454.5 thermal and 3200 electric.
             genCALCOLO_OUT.Qgn_in_th(nMese) = genCALCOLO_OUT.Qgn_out(nMese) / 0.55
@@ -316,7 +316,7 @@ Partial Public Class cl11300_2017
         relazione.Append("Qgn_in: ")
         relazione.AppendLine(genCALCOLO_OUT.Qgn_in(nMese))
 
-        If gen_XML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_A_METANO Then
+        If gen_XML.categoria = TERMOLOG.Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 
             relazione.Append("Qgn_in_th: ")
             relazione.AppendLine(genCALCOLO_OUT.Qgn_in_th(nMese))

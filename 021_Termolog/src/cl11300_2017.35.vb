@@ -118,7 +118,7 @@ Partial Public Class cl11300_2017
 
                         ' The Qos_POMPE split is applied only to condensing and traditional
                         ' boilers. For these the pump loss is the boiler's own.
-                        If gen_db.Categoria = E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE Or
+                        If gen_db.Categoria = E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE Or
                         gen_db.Categoria = E_CATEGORIA_GENERATORE.CALDAIA_TRADIEVLARIX Then
 
                             '15.05.2020

@@ -24,7 +24,7 @@ Partial Public Class cl11300_2017
 
         For Each genTmp_DB As clGeneratore_DB In CT.generatori_DB
             genTmp_XML = CT.generatori_XML.FindByGUID_XML(genTmp_DB.GUID_XML)
-            If genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE OrElse genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+            If genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
 
                 pompa = genTmp_XML
 
@@ -51,7 +51,7 @@ Partial Public Class cl11300_2017
 
                     Dim boolPompaElettrica As Boolean = False
 
-                    If genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE Or genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+                    If genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or genTmp_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                         ' Only an electric pump switches to the higher limit and to the
                         ' electric-only input.
                         boolPompaElettrica = DirectCast(genTmp_XML, clPompaDiCalore).PompaElettrica

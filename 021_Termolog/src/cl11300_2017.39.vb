@@ -169,7 +169,7 @@ Partial Public Class cl11300_2017
                 Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_H(SI_H.GUID, "")
                 If CT Is Nothing Then Continue For
                 For Each generatore As Archivi.clGeneratore_DB In CT.generatori_DB
-                    If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
+                    If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                         HaImpiantoElettrico = True
                         ' Exit For leaves only the generator loop. The flag stays true for the
                         ' remaining systems.
@@ -184,7 +184,7 @@ Partial Public Class cl11300_2017
                     Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_W(SI_W.GUID, "")
                     If CT Is Nothing Then Continue For
                     For Each generatore As Archivi.clGeneratore_DB In CT.generatori_DB
-                        If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA Then
+                        If generatore.Categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                             HaImpiantoElettrico = True
                             Exit For
                         End If

@@ -12,7 +12,7 @@ Partial Public Class cl11300_2017
         With CType(gen_XML, Archivi.clPompaDiCalore)
             ' Only heat pumps get the part-load EER curve. For other categories EER_Fc_gn(nMese)
             ' is not touched here.
-            If gen_XML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE Then
+            If gen_XML.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                 '10.4.2.1	Metodo B
                 '10.4.2.1.1	Prospetti 13, 14, 15 e 16
                 Select Case .RAFF_Funzionamento

@@ -197,7 +197,7 @@ Partial Public Class cl11300_2017
                         Dim boolCalcoloGeneratoreGenerico As Boolean = False
 
                         ' Both heat pump kinds are handled here, heat-only, DHW, HW or cooling.
-                        If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
+                        If genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse genXML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 #Region "Calcolo Pompa di calore o cogeneratore (con parte di bollitore)"
 
                             ' In a cooling-only plant both heat pump kinds go only to the cooling
@@ -205,7 +205,7 @@ Partial Public Class cl11300_2017
                             If CT.Serve_SoloC Then
                                 ' pompe di calore solo raffrescamento
                                 Select Case genXML.categoria
-                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore,
+                                    Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE,
                                          clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                                         ' Solo Raffrescamento
@@ -746,7 +746,7 @@ Partial Public Class cl11300_2017
 
         ' After all months, a Qos check runs when any heat pump of either kind is present. Its
         ' text only goes to the log.
-        If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore) Or
+        If CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) Or
             CT.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then
 
             Dim TestoPompe As String = Epix5_genCALCOLO_Qos_POMPE(cl11300_2017.E_CONTROLLO_QOS.POMPA_NORMALE, CT)

@@ -229,7 +229,7 @@ Partial Public Class cl11300_2017
                 End If
 
                 'controllo tcut off T per pdc all acqua
-                If g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE OrElse g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchineFrigorifere Then
+                If g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MacchineFrigorifere Then
                     ' The cast relies on every generator in the heat pump or chiller category
                     ' being a clPompaDiCalore.
                     Dim pdc_mf As clPompaDiCalore = DirectCast(g, clPompaDiCalore)

@@ -130,8 +130,8 @@ Partial Public Class cl11300_2017
                         'teleriscaldamento
                         Epix5_Generazione_Teleriscaldamento(CT, swrScrivi, gen_CALCOLO, genXML)
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_Elettrica,
-                         Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_A_METANO
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE,
+                         Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                         ' Only the simplified heat pump is computed here. Other heat pumps get
                         ' just a note in the report.
@@ -167,7 +167,7 @@ Partial Public Class cl11300_2017
 
             'se ci sono delle pompe di calore, calcolo il contributo solare
 
-            If CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pdc_Elettrica) Or CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_A_METANO) Then
+            If CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) Or CT.generatori_DB.UsoCategoria(Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO) Then
 
                 ' Solar Qos for heat pumps is computed once per plant, after every generator has
                 ' been processed. It runs whenever the plant has an electric or gas heat pump,

@@ -239,7 +239,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                 End If
 
                 For Each ObStrSenzaFin As Termolog.Archivi.Edificio.clDispersione_11300 In Locale_conFinestra.collDispersioni
-                    If ObStrSenzaFin.tipoStrutt <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento Then Continue For
+                    If ObStrSenzaFin.tipoStrutt <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then Continue For
                     If Not ObStrSenzaFin.Includi_Apportosolare Then Continue For
                     If String.Equals(ObStrSenzaFin.Verso, Verso_AmbienteEsterno, StringComparison.CurrentCultureIgnoreCase) Then
 

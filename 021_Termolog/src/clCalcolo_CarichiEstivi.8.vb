@@ -112,7 +112,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                 End If
                 For Each disp As clDispersione_11300 In locale.collDispersioni
                     ' Only windows are handled here.
-                    If (disp.tipoStrutt <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento) Then GoTo NextDisp
+                    If (disp.tipoStrutt <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA) Then GoTo NextDisp
 
                     ' Only dispersions whose Verso equals the "su" value, compared without regard
                     ' to case, contribute.
@@ -347,7 +347,7 @@ Continuo:
             For Each locale As clLocale_11300 In zona.collLocali
                 For Each disp As clDispersione_11300 In locale.collDispersioni
                     Select Case disp.tipoStrutt
-                        Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento
+                        Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                             ' Windows and opaque elements use separate dictionaries, so the same
                             ' ID may appear in both.
                             If (Not dictionaryFINESTRE.ContainsKey(disp.IDStruttura)) Then

@@ -208,7 +208,7 @@ Partial Public Class clDiagnosiPerStampa
         ' ones. Only structures marked utilizzata get a row, and the two loops decide the row
         ' order.
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.PARETE Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.PARETE Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("pareti").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -217,7 +217,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
 
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.VERTICALE Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.VERTICALE Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("pareti").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -257,7 +257,7 @@ Partial Public Class clDiagnosiPerStampa
         trovato = False
 
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.COPERTURA Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.COPERTURA Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("coperture").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -266,7 +266,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
 
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("coperture").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -299,7 +299,7 @@ Partial Public Class clDiagnosiPerStampa
         trovato = False
         'controlla se è inserita almeno una struttura opaca
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_LATERALE_SU_ZONA_NON_RISCALDA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_LATERALE_SU_ZONA_NON_RISCALDA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("solai").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -308,7 +308,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
         'stessa cosa per le precalcolate
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.INFERIORE_ORIZZONTALE_VERSO_ZONA_NON_RISCALDATA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.INFERIORE_ORIZZONTALE_VERSO_ZONA_NON_RISCALDATA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("solai").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True

@@ -93,7 +93,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim i As Integer
         For i = 1 To prog.IstanzaProprieta.gb_numStrutture
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     If Not prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then Continue For
                     Dim pontino As Archivi.Elementi.PonteTermico = Nothing
                     For indicePonte As Integer = 0 To pons.Count - 1
@@ -207,7 +207,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim i As Integer
         For i = 1 To prog.IstanzaProprieta.gb_numStrutture
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     ' Only glass-type opaque structures go in this annex; the opaque-structures
                     ' annex skips them.
                     If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.vetro Then Continue For
@@ -348,7 +348,7 @@ Partial Public Class clDiagnosiPerStampa
             Select Case prog.IstanzaProprieta.gb_Strutture(i).Tipo
                 ' Green roofs are printed together with opaque structures here. Glass types are
                 ' left to allegatoVetri.
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, clProprietaProgetto.E_TIPO_STRUTTURA.copertura_verde
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.copertura_verde
                     If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.vetro Then Continue For
                     If Not (prog.IstanzaProprieta.gb_Strutture(i).utilizzata OrElse listaIDOpacheMigliorate.Contains(prog.IstanzaProprieta.gb_Strutture(i).id)) Then Continue For
                     If prog.L10_stampa_StruttureOpacheInt Then

@@ -109,7 +109,7 @@ Public Module clFunzioni_11300
                 End Select
 
             ' Liquid, gaseous and solid fuels each have their own pair; any other fuel returns 0.
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 If Archivi.clCombustibile.E_Combustibile_Liquido(comb.Categoria) Then
                     Select Case singoloServizio
                         Case Archivi.clDati.E_SINGOLO_SERVIZIO.H : Return 0.82
@@ -127,7 +127,7 @@ Public Module clFunzioni_11300
                     End Select
                 End If
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                 ' H and W depend on boolEndotermico, read by casting gen_XML to clPompaDiCalore. C
                 ' is 2.5 either way.
@@ -160,7 +160,7 @@ Public Module clFunzioni_11300
                     Case Archivi.clDati.E_SINGOLO_SERVIZIO.W : Return 0.97
                 End Select
 
-            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
+            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_LEGGE90_SENZAIMPIANTO
                 ' NESSUNO uses the no-system table, which has no value for C and so returns 0.
                 Return Legge90_SENZA_IMPIANTO_H_W_Eta_gn(singoloServizio)
 

@@ -121,7 +121,7 @@ Partial Public Class clGriglia_EnergiaPrimaria
 
         ' The heat pump is loaded from XML only to read PompaElettrica. Electric heaters are
         ' always electric. Any other category reads Qgn_in in place of the electric input.
-        If gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE Then
+        If gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
             Dim PDC As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
             PDC.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
             elettrica = PDC.PompaElettrica

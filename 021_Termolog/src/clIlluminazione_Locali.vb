@@ -216,7 +216,7 @@ Public Class clIlluminazione_Locali
                             ' VERSO_DaEnumAStringa(0) count, compared without regard to case. All
                             ' other openings add nothing to the window areas or to the shading
                             ' product.
-                            If disperd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.serramento And disperd.Includi_Apportosolare = True Then
+                            If disperd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA And disperd.Includi_Apportosolare = True Then
                                 '-----------------------------------------------------------
                                 ' SOLO ESPOSIZIONE VERSO SUD
                                 '-----------------------------------------------------------
@@ -732,7 +732,7 @@ Public Class clIlluminazione_Locali
                     ' PER OGNI DISPERSIONE ora comprende solo parete verso l'esterno e pavimento e sopra il suolo e con terreno
                     '-----------------------------------------------------------
                     For Each disperd As clDispersione_11300 In ZoneNONRisc.collDispersioni
-                        If disperd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.serramento And disperd.Includi_Apportosolare = True Then
+                        If disperd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA And disperd.Includi_Apportosolare = True Then
                             '-----------------------------------------------------------
                             ' SOLO ESPOSIZIONE VERSO SUD
                             '-----------------------------------------------------------

@@ -130,7 +130,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         NumVetri = prog.IstanzaProprieta.ContaOpacheVetro_Utilizzate
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
-            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Then
+            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                 If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Vetro Then
 
                     If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
@@ -219,7 +219,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         File.Delete(dir_temp & "\Precalcolata_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
         NumPrecalcolata = prog.IstanzaProprieta.ContaPrecalcolate_Utilizzate
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
-            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata Then
+            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     Dim p As New Archivi.Elementi.PrecalcolataPerStampa(prog.SoloCERTIFICAZIONE, prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, dir_temp)
 
@@ -242,7 +242,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             ' Opaque structures and wall groups go into the same annex, in gb_Strutture order.
-            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Or prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.GruppoPareti Then
+            If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Or prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.GruppoPareti Then
                 ' Glass-type opaque structures are left out here because allegatoVetri prints
                 ' them.
                 If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Vetro Then

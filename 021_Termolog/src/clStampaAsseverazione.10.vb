@@ -176,7 +176,7 @@ Partial Public Class clStampaAsseverazione
         For k As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numStrutture
             Dim p_strt_proprieta As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.gb_Strutture.Item(k)
 
-            If (p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PLD) Then
+            If (p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA OrElse p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PLD) Then
                 Dim strt As New Archivi.Elementi.Opaca
                 strt.RetrieveFromId(String.Empty, p_strt_proprieta.id, False, cn)
 
@@ -211,7 +211,7 @@ Partial Public Class clStampaAsseverazione
                     End Select
                 End If
             End If
-            If p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA Then
+            If p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                 Dim strt As New Archivi.Elementi.Precalcolata
                 strt.RetrieveFromId(String.Empty, p_strt_proprieta.id, cn)
                 If strt.StrutturaOggettoIntervento OrElse strt.siTrasm Then
@@ -680,7 +680,7 @@ finito:
                         Continue For
                     End If
                     Select Case alCompleto.Item(i).generatori_XML.Item(j).categoria
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pDCgas
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pDCgas
                             ' A heat pump serving hot water that replaced an electric boiler or a
                             ' gas/oil water heater goes to the PDCACS table. The comparison is on
                             ' the lowercased text. The same pump can also reach the PDC table
@@ -730,7 +730,7 @@ finito:
                                 CaldOK = True
                                 ibrido.genCOND = g
                             End If
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                             Dim g As Archivi.clPompaDiCalore = alCompleto.Item(i).generatori_XML.Item(j)
                             If g.Serve_H Then
                                 tmpPDC.Add(g)

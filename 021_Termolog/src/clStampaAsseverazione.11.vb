@@ -961,7 +961,7 @@ Partial Public Class clStampaAsseverazione
                                 caldaiaAriaTrainate.Add(generatore)
                             End If
                         End If
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         Dim generatore = DirectCast(lstCentraliNew(icentr).generatori_XML.Item(igen), Archivi.clPompaDiCalore)
                         ' Heat pumps count only when they serve heating.
                         If generatore.Serve_H Then

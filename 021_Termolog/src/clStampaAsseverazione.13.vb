@@ -702,7 +702,7 @@ Partial Public Class clStampaAsseverazione
 
                                 End If
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
                                 strimpiantoesistenteintero_pdc = True
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Teleriscaldamento
                                 strimpiantoesistenteintero_teleris = True
@@ -873,7 +873,7 @@ Partial Public Class clStampaAsseverazione
                                         ' Every heat pump or air generator of the matching new
                                         ' central adds one row, all with the same replaced type
                                         ' and power.
-                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
+                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Generatore_Aria
                                             Dim pdc As Archivi.clPompaDiCalore = listanuovagen(i).generatori_XML(j)
 
                                             cpaSost.pnPDC = pdc.Pn(False, False)
@@ -924,7 +924,7 @@ Partial Public Class clStampaAsseverazione
                             End If
 
 
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Di_Calore
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                             Dim gen As Archivi.clPompaDiCalore = listanuovagen(i).generatori_XML(j)
 

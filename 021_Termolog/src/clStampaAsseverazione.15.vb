@@ -1162,7 +1162,7 @@ Partial Public Class clStampaAsseverazione
                                 End If
 
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_elettrica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
                                 bool_pdc_ris = True
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TLR
                                 bool_tele = True
@@ -1322,7 +1322,7 @@ Partial Public Class clStampaAsseverazione
 
                                 Select Case gen.categoria
 
-                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_elettrica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
+                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
                                         Dim genpdc As Archivi.clPompaDiCalore = gen
                                         Dim sssss As Single
                                         tempSTstruct.pnPDC = genpdc.Pn(False, False)
@@ -1380,7 +1380,7 @@ Partial Public Class clStampaAsseverazione
                             listaGascom.Add(boil)
                         End If
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_elettrica
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
 
                         Dim geopdc As Archivi.clPompaDiCalore = gen
 

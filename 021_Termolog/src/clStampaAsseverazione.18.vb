@@ -139,7 +139,7 @@ Partial Public Class clStampaAsseverazione
                             Else
                                 tipogen = "Caldaia a bassa temperatura"
                             End If
-                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Elettrica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Gas_Assorbimento
+                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_Gas_Assorbimento
                             tipogen = "Pompa di calore"
                         Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleRiscaldamento
                             tipogen = "Teleriscaldamento"

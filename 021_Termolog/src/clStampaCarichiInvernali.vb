@@ -629,7 +629,7 @@ Public Class clStampaCarichiInvernali
                         ' Windows take their transmittance from the stored structure's Uw and
                         ' their flux from outPRO_H.Fiw. Other elements use disp.U and outPRO_H.Fi.
                         ' In both cases Hix gets the same value printed in the Trasm column.
-                        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento Then
+                        If disp.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
                             Dim strut As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = p_prog.IstanzaProprieta.RecuperaStruttura(disp.tipoStrutt, disp.IDStruttura, False)
                             DatasetDettaglio.Tables("FI_dispersione").Rows.Add(disp.Elemento_Disperdente, disp.Verso, disp.Direzione, Format(disp.e, "#,##0.00"), Format(disp.AreaNetta, "#,##0.00"), Format(strut.Uw, "#,##0.000"), Format(disp.Hix(strut.Uw), "#,##0.000"), Format(disp.outPRO_H.btrx, "#,##0.00"), Format(disp.outPRO_H.Fiw, "#,##0.000"))
                         Else

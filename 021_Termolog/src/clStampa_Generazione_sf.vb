@@ -165,7 +165,7 @@ Public Class clStampa_Generazione_sf
                 Dim stampaPompa As Boolean = legge90_lombardia
                 Dim stampaElettrica As Boolean = False
 
-                If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico OrElse gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Then
+                If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico OrElse gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
 
                     If gen_xml.Serve_H OrElse gen_xml.Serve_W Then
                         ' Generators are keyed by name, so only the first pump with a given name
@@ -181,7 +181,7 @@ Public Class clStampa_Generazione_sf
 
                             Dim qgn_out As Double = gen_CALCOLO.outH.Qgn_out_Stagionale + gen_CALCOLO.outW.Qgn_out_Stagionale
 
-                            Dim PDC As New clPompaDiCalore(folderTemp, gen_xml.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore, gen_xml.Servizio)
+                            Dim PDC As New clPompaDiCalore(folderTemp, gen_xml.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_xml.Servizio)
                             PDC.CaricaDaXML(gen_xml.GUID_XML, gen_xml.GUID_appartenenza)
                             ' Electric pumps are measured on their electric input. The others use
                             ' Qgn_in.
@@ -818,7 +818,7 @@ Public Class clStampa_Generazione_sf
         Select Case gen_XML.categoria
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogeneratori
                 stampaQl = False
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 stampaQl = False
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico
                 stampaQl = False
@@ -991,8 +991,8 @@ Public Class clStampa_Generazione_sf
 
                 ' Electric pumps and electric generators report their input through the electric
                 ' quantity, so the Qgn,in row matches the SPF input used in CreazioneTabelle.
-                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico Then
-                    Dim pdc As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore, gen_XML.Servizio)
+                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico Then
+                    Dim pdc As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
                     pdc.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                     elettrica = pdc.PompaElettrica
                     pdc = Nothing
@@ -1021,8 +1021,8 @@ Public Class clStampa_Generazione_sf
                 Dim elettrica As Boolean = False
 
 
-                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico Then
-                    Dim pdc As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore, gen_XML.Servizio)
+                If gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ibrida_solare_termico_o_fotovoltaico Then
+                    Dim pdc As New clPompaDiCalore(folderTemp, gen_XML.GUID_appartenenza, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, gen_XML.Servizio)
                     pdc.CaricaDaXML(gen_XML.GUID_XML, gen_XML.GUID_appartenenza)
                     elettrica = pdc.PompaElettrica
                     pdc = Nothing

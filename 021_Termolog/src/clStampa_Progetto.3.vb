@@ -274,7 +274,7 @@ Partial Public Class clStampa_Progetto
                     If num > 0 Then
                         ' The row count comes from ContaStruttureVersoTerreno, and the rows
                         ' written are the structures of type StrutturaVSTerreno.
-                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_VS_TERRENO)
+                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO)
                             StruttureVsTerreno_AggiungiRiga(txText, tabella, iRiga, s)
                             iRiga += 1
 
@@ -297,7 +297,7 @@ Partial Public Class clStampa_Progetto
                     If num > 0 Then
                         ' The row count comes from ContaPonti, and the rows written are the
                         ' structures of type PonteTermico.
-                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO)
+                        For Each s As clProprietaProgetto.STRUTTURA_STRUTTURE In progettoCorrente.IstanzaProprieta.gb_Strutture.Where(Function(x) x.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE)
                             StrutturePT_AggiungiRiga(txText, tabella, iRiga, s)
                             iRiga += 1
                         Next

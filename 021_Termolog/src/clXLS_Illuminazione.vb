@@ -484,7 +484,7 @@ Public Class clXLS_Illuminazione
                     ' Only Serramento elements that have Includi_Apportosolare set and whose Verso
                     ' matches Orizzonte (case-insensitive) are listed. VB's And evaluates both
                     ' operands.
-                    If dispersione_11300.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento And dispersione_11300.Includi_Apportosolare Then
+                    If dispersione_11300.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA And dispersione_11300.Includi_Apportosolare Then
                         If dispersione_11300.Verso.ToUpper = TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(TERMOLOG.Archivi.ClGlobal.E_VERSO.ORIZZONTALE).ToUpper Then
                             vetro = True
                         End If

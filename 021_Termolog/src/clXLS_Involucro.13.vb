@@ -31,7 +31,7 @@ Partial Public Class clXLS_Involucro
             Dim boolR As Boolean = False
 
             Select Case dispo.tipoStrutt
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.Serramento
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     If dispo.Verso_SerraSolare = True Then
                         boolR = True
                     End If

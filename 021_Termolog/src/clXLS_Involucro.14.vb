@@ -50,7 +50,7 @@ Partial Public Class clXLS_Involucro
 				For Each disp In locale.collDispersioni
 					'SECONDO TIPO 
 					Select Case disp.tipoStrutt
-						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+						Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 							' A window facing a sunspace is listed even if it fails the inclusion
 							' test. This check must match the one in the row writer, or a room
 							' heading gets printed with no rows under it.
@@ -114,7 +114,7 @@ Partial Public Class clXLS_Involucro
 
 			'SECONDO TIPO 
 			Select Case disp.tipoStrutt
-				Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+				Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
 					If disp.Verso_SerraSolare Then
 						boolStampa = True
@@ -222,7 +222,7 @@ Partial Public Class clXLS_Involucro
 				For Each disp In locale.collDispersioni
 					'SECONDO TIPO 
 					Select Case disp.tipoStrutt
-						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+						Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 							If clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(progettoCorrente, disp, boolRISC) Then
 								boolStampa = True
 								Exit For
@@ -272,7 +272,7 @@ Partial Public Class clXLS_Involucro
 
 			'SECONDO TIPO 
 			Select Case disp.tipoStrutt
-				Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+				Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
 					If clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(progettoCorrente, disp, boolRISC) Then
 						boolStampa = True
@@ -394,7 +394,7 @@ Partial Public Class clXLS_Involucro
 
 					'SECONDO TIPO 
 					Select Case disp.tipoStrutt
-						Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+						Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 							If clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(progettoCorrente, disp, boolRISC) Then
 								boolStampa = True
 							End If

@@ -124,7 +124,7 @@ Public Class ctrConfrontaZNR
             Case E_TIPO_STRUTTURAS.E_PARETE
                 TipoStruttura = E_TIPO_STRUTTURA.PARETE
             Case E_TIPO_STRUTTURAS.E_FINESTRA
-                TipoStruttura = E_TIPO_STRUTTURA.SERRAMENTO
+                TipoStruttura = E_TIPO_STRUTTURA.FINESTRA
             Case E_TIPO_STRUTTURAS.E_COPERTURA
                 TipoStruttura = E_TIPO_STRUTTURA.COPERTURA
             Case E_TIPO_STRUTTURAS.E_PAVIMENTO
@@ -145,7 +145,7 @@ Public Class ctrConfrontaZNR
                     If TipoStrutturaConfronta = E_TIPO_STRUTTURAS.SERRAMENTI_DEFAULT Then TipoStruttura = E_TIPO_STRUTTURA.SERRAMENTO_DEFAULT
                 Else
                     'Riscaldato
-                    TipoStruttura = E_TIPO_STRUTTURA.SERRAMENTO
+                    TipoStruttura = E_TIPO_STRUTTURA.FINESTRA
                 End If
 
             Case E_TIPO_STRUTTURAS.PARETI_PILASTRI
@@ -155,7 +155,7 @@ Public Class ctrConfrontaZNR
                     TipoStruttura = E_TIPO_STRUTTURA.PARETE
                 Else
                     'Riscaldato
-                    TipoStruttura = E_TIPO_STRUTTURA.SERRAMENTO
+                    TipoStruttura = E_TIPO_STRUTTURA.FINESTRA
                 End If
 
         End Select

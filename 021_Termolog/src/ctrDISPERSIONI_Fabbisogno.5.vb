@@ -107,7 +107,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                     StampaIlRecord = True
                                 End If
 
-                            Case clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_STRUTTURA.ventilata
+                            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_STRUTTURA.ventilata
                                 Select Case Disp.Verso.ToLower
                                     Case ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.direttoAlSuolo).ToLower
                                         StampaIlRecord = True

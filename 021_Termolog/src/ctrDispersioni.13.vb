@@ -216,12 +216,12 @@ Partial Public Class ctrDispersioni
             Return False
 
         End If
-        If GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Or
+        If GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Or
            GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COSTANTE Or
            GridDispersioni(rigaDaCuiDetrarre, 16).CellValue = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VUOTO Then Return False 'non posso mettere in detrazione a una riga che è un pontico o un edificio_adiacente
 
         ' Thermal bridges and constant rows have no area, so they can never be deducted.
-        If strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Or
+        If strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Or
             strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COSTANTE Then Return False
 
 
@@ -239,9 +239,9 @@ Partial Public Class ctrDispersioni
         ' bPiola marks a target row that is a perimeter opaque wall or a precalculated wall.
         ' Horizontal opaque elements, ceilings, windows and door-windows are then rejected as
         ' deductions.
-        If s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA And s.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.OPACA_PERIMETRALE Then
+        If s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And s.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.OPACA_PERIMETRALE Then
             bPiola = True
-        ElseIf s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA And s.TipoPrecalcolata = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE Then
+        ElseIf s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA And s.TipoPrecalcolata = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE Then
             bPiola = True
         End If
         s = Nothing
@@ -250,7 +250,7 @@ Partial Public Class ctrDispersioni
 
             Dim bOpacaPerimetrale As Boolean = False
             Dim bTrasparente As Boolean = False
-            If strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA Then
+            If strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                 Select Case strutturaDaDetrarre.TipoOpaca
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.OPACA_ORIZZONTALE
                         bOpacaPerimetrale = True
@@ -258,7 +258,7 @@ Partial Public Class ctrDispersioni
                             TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.PORTA_FINESTRA
                         bTrasparente = True
                 End Select
-            ElseIf strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA Then
+            ElseIf strutturaDaDetrarre.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                 Select Case strutturaDaDetrarre.TipoPrecalcolata
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                         bOpacaPerimetrale = True

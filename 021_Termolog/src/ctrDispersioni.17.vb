@@ -557,7 +557,7 @@ Partial Public Class ctrDispersioni
         For n As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             With progettoCorrente.IstanzaProprieta.gb_Strutture(n)
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.OPACA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                         Select Case .TipoOpaca
                             Case clProprietaProgetto.E_TIPO_OPACA.TRAMEZZO_NON_ABITABILE
                             Case Else
@@ -623,7 +623,7 @@ Partial Public Class ctrDispersioni
         For n As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             With progettoCorrente.IstanzaProprieta.gb_Strutture(n)
                 Select Case .Tipo
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                         If Not (boolVerso_Terreno AndAlso .versoEnum = ClGlobal.E_VERSO.Terreno) Then
                             Select Case .TipoPrecalcolata
                                 Case clProprietaProgetto.E_TIPO_PRECALCOLATA.CONTROTERRA_TERRENO, clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA

@@ -34,7 +34,7 @@ Partial Public Class ctrDispersioni
             Select Case stru.Tipo
                 ' Windows match here only so that they add nothing to the floor list.
                 Case E_TIPO_STRUTTURA.FINESTRA
-                Case E_TIPO_STRUTTURA.PRECALCOLATA
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     ' With analytical ground structures on and automatic floors off, any structure
                     ' whose verso is "TERRENO" in any letter case is skipped. The jump lands just
                     ' before Next, so the loop goes on with the next index.
@@ -43,7 +43,7 @@ Partial Public Class ctrDispersioni
                         Case E_TIPO_PRECALCOLATA.Pavimento
                             combo.Items.Add(Strutture_DammiNodo(i, tbPRECALCOLATA, chiaveCOPERTURA))
                     End Select
-                Case E_TIPO_STRUTTURA.Opaca
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     If stru.TipoOpaca <> E_TIPO_OPACA.PONTE_TERMICO Then
                         ' Same ground rule as for precalculated structures, applied to opaque ones
                         ' other than thermal bridges.
@@ -148,7 +148,7 @@ piccolaParco:
             Case E_TIPO.NELEMENTI
                 tt = E_TIPO_STRUTTURA.NELEMENTI
             Case E_TIPO.STRU_INTERNO
-                tt = E_TIPO_STRUTTURA.Opaca
+                tt = E_TIPO_STRUTTURA.STRUTTURA_OPACA
             Case E_TIPO.INVOLUCRO_RESISTENZA
                 tt = E_TIPO_STRUTTURA.Resistenza
             Case E_TIPO.LOCALE
@@ -158,7 +158,7 @@ piccolaParco:
             Case E_TIPO.FINESTRA
                 tt = E_TIPO_STRUTTURA.PONTE
             Case E_TIPO.STRU_V_TERRENO
-                tt = E_TIPO_STRUTTURA.PRECALCOLATA
+                tt = E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
             Case E_TIPO.PRECALCOLATA
                 Dim pre As New Elementi.Precalcolata()
                 pre.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), id, Nothing)

@@ -17,7 +17,7 @@ Partial Public Class ctrDispersioni
         For index = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             line = progettoCorrente.IstanzaProprieta.gb_Strutture(index)
             Select Case line.Tipo
-                Case E_TIPO_STRUTTURA.PRECALCOLATA
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                     If line.GUIDStruttura = guid Then
                         Select Case line.TipoPrecalcolata
@@ -169,7 +169,7 @@ Partial Public Class ctrDispersioni
                         ' "KS" & 12 gives "KS12".
                         Case E_TIPO_STRUTTURA.OPACO, E_TIPO_STRUTTURA.OPACO_APERTURA
                             Call Ig1.DizionarioColore.Add(tbOPACA & stru.id.ToString, elemGrafG)
-                        Case E_TIPO_STRUTTURA.PRECALCOLATA
+                        Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                             Call Ig1.DizionarioColore.Add(tbPRECALCOLATA & stru.id.ToString, elemGrafG)
                         Case E_TIPO_STRUTTURA.STRUTTURA_CON_TERRENO
                             Call Ig1.DizionarioColore.Add(tbSTRUVSTERRENO & stru.id.ToString, elemGrafG)
@@ -291,7 +291,7 @@ Partial Public Class ctrDispersioni
                     Call Ig1.DizionarioStrutture.Add(tbOPACA & itm.id.ToString, tmp & IIf(itm.spessore > 0, vbNewLine & "s=" & Format(itm.spessore, Strumenti.Formattazione.FormatSpessori) & " mm", ""))
                 Case E_TIPO_STRUTTURA.OPACO_APERTURA
                     Call Ig1.DizionarioStrutture.Add(tbOPACA_APERTURA & itm.id.ToString, tmp)
-                Case E_TIPO_STRUTTURA.PRECALCOLATA
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     Call Ig1.DizionarioStrutture.Add(tbPRECALCOLATA & itm.id.ToString, tmp)
                 Case E_TIPO_STRUTTURA.STRUTTURA_CON_TERRENO
                     Call Ig1.DizionarioStrutture.Add(tbSTRUVSTERRENO & itm.id.ToString, tmp)

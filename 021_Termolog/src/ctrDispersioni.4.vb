@@ -53,7 +53,7 @@ Partial Public Class ctrDispersioni
             Case tbFINESTRA
                 tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
             Case tbPONTE
-                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
             Case tbSTRUVSTERRENO
                 tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STR_CONTATTO
             Case tbPRECALCOLATA
@@ -241,7 +241,7 @@ Partial Public Class ctrDispersioni
             '-----------------------------------------
             ' SE SONO UNA STRUTTURA PONTE
             '-----------------------------------------
-            If infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
+            If infos_struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                 Dim Lista As New List(Of clElementoComboOpaca)
                 ' PRENDO TUTTE LE STRUTTURE OPACHE CHE HO INSERITO PRIMA
                 ' RESTITUISCE LE STRUTTURE OPACHE PER I PONTI TERMICI

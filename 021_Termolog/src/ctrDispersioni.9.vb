@@ -402,7 +402,7 @@ Partial Public Class ctrDispersioni
             Else
 
                 booleanaFinestra = dove.Item(I, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VETRO
-                booleanaFinestra = booleanaFinestra Or (dove.Item(I, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO)
+                booleanaFinestra = booleanaFinestra Or (dove.Item(I, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE)
                 booleanaFinestra = booleanaFinestra Or (dove.Item(I, 16).CellValue = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PAVIMENTO)
 
                 If booleanaFinestra Then

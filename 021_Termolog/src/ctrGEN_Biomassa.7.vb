@@ -421,7 +421,7 @@ Partial Public Class ctrGEN_Biomassa
                                 Case Generatore.E_TIPOLOGIA_GEN.bassa_temperatura
                                     cmbB3_B12.SelectedIndex = 1
                             End Select
-                        ElseIf gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.gasolio Or gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.olio_combustibile Then
+                        ElseIf gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.gasolio Or gen_da_importare.Combustibile = Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE Then
                             Select Case gen_da_importare.Tipologia
                                 Case Generatore.E_TIPOLOGIA_GEN.tradievlarix
                                     cmbB3_B12.SelectedIndex = 0

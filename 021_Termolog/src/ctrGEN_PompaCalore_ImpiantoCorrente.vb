@@ -651,7 +651,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
 
         Dim tmpGeneratore As New Archivi.Elementi.Generatore
         tmpGeneratore.RetrieveFromId(db, id)
-        If tmpGeneratore.SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE Then
+        If tmpGeneratore.SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE Then
             Return False
         End If
 
@@ -660,7 +660,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
             Return False
         End If
 
-        Dim tmppdc As New Archivi.clPompaDiCalore(PFolderTemp, "", Archivi.clPompaDiCalore.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+        Dim tmppdc As New Archivi.clPompaDiCalore(PFolderTemp, "", Archivi.clPompaDiCalore.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
         tmppdc.FromXMLNew(tmpGeneratore.PompaCalore)
 
         ' The check runs on a separate temporary instance, so the current generator is untouched
@@ -787,7 +787,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         tmpGeneratore.Pompa_PozzoCaldo = CInt(IIf(CtrPompaDiCalore1.Fluido = clPompaDiCalore.E_FluidoPompa.Acqua, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.NO, Archivi.Elementi.Generatore.E_POMPA_POZZOCALDO.SI))
         tmpGeneratore.Pompa_Pozzofreddo = CtrPompaDiCalore1.Sorgente
 
-        tmpGeneratore.SistemaGenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
+        tmpGeneratore.SistemaGenerazione = Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
 
         ' Index 0 maps to ADSORSIONE; every other index maps to ELETTRICA.
         If CtrPompaDiCalore1.cmbFunzionamentoPompa.SelectedIndex = 0 Then

@@ -106,8 +106,8 @@ Partial Public Class ctrGestioneGeneratori
                         End If
                     End Using
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
-                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.Riscaldamento)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno
@@ -155,7 +155,7 @@ Partial Public Class ctrGestioneGeneratori
                                     For Each Gen_Rev_DB In INFO_GeneratoreCompl_revers_DB
                                         If Gen_Rev_DB.GUIDPDCReversibile = currGen_DB.GUIDPDCReversibile Then
                                             'carico il pdc reversibile e lo mando al frm
-                                            PDC_Rev = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                                            PDC_Rev = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
                                             PDC_Rev.CaricaDaXML(Gen_Rev_DB.GUID_XML, centrale_Ibrida.GUID)
                                             If anno > 0 Then
                                                 generatoreXML.AnnoCostruzione = anno
@@ -267,7 +267,7 @@ Partial Public Class ctrGestioneGeneratori
                                     For Each Gen_Rev_DB In INFO_GeneratoreCompl_revers_DB
                                         If Gen_Rev_DB.GUIDPDCReversibile = currGen_DB.GUIDPDCReversibile Then
                                             'carico il pdc reversibile e lo mando al frm
-                                            PDC_REV = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                                            PDC_REV = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp, centrale_Ibrida.GUID, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
                                             PDC_REV.CaricaDaXML(Gen_Rev_DB.GUID_XML, centrale_Ibrida.GUID)
                                             PDC_REV_GUID = Gen_Rev_DB.GUID_XML
                                             If (creaNuovo) Then
@@ -377,8 +377,8 @@ Partial Public Class ctrGestioneGeneratori
             ' In a cooling plant only heat pumps and electric systems are editable. Any other
             ' category returns False and leaves generatoreXML as passed.
             Select Case categoria
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
-                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+                    generatoreXML = New Archivi.clPompaDiCalore(pFolderTemp, Me.pGUIDCentraleTermica, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CentriGANIBRIDO)
                     generatoreXML.CaricaDaXML(GUID_XML, Me.pGUIDCentraleTermica)
                     If anno > 0 Then
                         generatoreXML.AnnoCostruzione = anno

@@ -1461,7 +1461,7 @@ Public Class ctrImpianto_Wizard_H
             ' Qualsiasi applies no filter on SistemaGenerazione.
             Select Case tipoGen
                 Case qualeGeneratore.PDC
-                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE Then
+                    If Generatori(i).SistemaGenerazione <> Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE Then
                         Continue For
                     End If
                 Case qualeGeneratore.Biomassa

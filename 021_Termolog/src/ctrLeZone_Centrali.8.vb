@@ -203,7 +203,7 @@ Partial Public Class ctrLeZone_Centrali
                     pStato = E_COSA_STO_FACENDO.E_GENERATORE_COMBUSTIONE
 
                 ' Both heat pump categories are handled the same way.
-                Case E_CATEGORIA_GENERATORE.Pompa_di_calore
+                Case E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                     If raffrescamento Then
                         pStato = E_COSA_STO_FACENDO.E_GENERATORE_POMPA_RAFFRESCAMENTO
                         CtrGEN_PompaCalore_Raffrescamento.CtrPompaDiCalore1.CambiaModo(False, True, False, False)

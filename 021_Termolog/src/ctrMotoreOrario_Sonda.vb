@@ -242,7 +242,7 @@ Public Class ctrMotoreOrario_Sonda
         Select Case struttura.Tipo
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.porta
                 Return cmbSonde.AdvTree.FindNodeByName(chiavePORTA)           'nodo generico porta
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.opaca
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case struttura.TipoOpaca
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.muritm
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePARETE)  'nodo generico parete
@@ -259,7 +259,7 @@ Public Class ctrMotoreOrario_Sonda
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.vetro
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveVETRO)
                 End Select
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case struttura.TipoPrecalcolata
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.muritm
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePARETE)  'nodo generico parete

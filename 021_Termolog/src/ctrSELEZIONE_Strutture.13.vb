@@ -279,7 +279,7 @@ salta2:
         chiave = trvStruA.SelectedNode.Name
 
         Select Case cosaStruttura
-            Case E_TIPO_STRUTTURA.OPACA
+            Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Dim chiaveStruttura As String
 
                 chiaveStruttura = ""
@@ -329,7 +329,7 @@ salta2:
             Case E_TIPO_STRUTTURA.FINESTRA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_FINESTRA, idStruttura)
             Case E_TIPO_STRUTTURA.PONTE : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PONTE, idStruttura)
             Case E_TIPO_STRUTTURA.V_TERRA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_STRU_VS_TERRENO, idStruttura)
-            Case E_TIPO_STRUTTURA.PRECALCOLATA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PRECALCOLATA, idStruttura)
+            Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA : Modifica_Struttura(True, frmTermolog.E_QUALE_STRUTTURA.E_PRECALCOLATA, idStruttura)
         End Select
 
         MostraStrutture_ArchivioGenerale(trvStruA, True, True)

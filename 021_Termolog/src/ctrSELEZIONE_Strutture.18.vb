@@ -138,7 +138,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 e.Node.Nodes.Add(node)
             End If
 
-        ElseIf tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA Then
+        ElseIf tipoStruttura = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
 
             Dim opaca As New Archivi.Elementi.Opaca()
             opaca.RetrieveFromId(ClGlobal.File_DB, id, False, Nothing)

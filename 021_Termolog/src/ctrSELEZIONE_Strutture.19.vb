@@ -91,7 +91,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Select Case pStruttura.Tipo
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
                     titolo1 = "Componenti opachi"
 
                     Select Case pStruttura.TipoOpaca
@@ -116,11 +116,11 @@ Partial Class ctrSELEZIONE_Strutture
                     TitoloUnita = "Serramenti"
                     titolo1 = TitoloUnita
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     TitoloUnita = "Ponti termici"
                     titolo1 = TitoloUnita
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     titolo1 = "Componenti opachi precalcolati"
                     Select Case pStruttura.TipoPrecalcolata
 
@@ -157,7 +157,7 @@ Partial Class ctrSELEZIONE_Strutture
             ' Floor B] plus Wall C gives [Wall C, Wall A, Floor B].
             For iDAT = 0 To listaValoriByUso.Item(titolo1).Count - 1
 
-                If pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA OrElse pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI Then
+                If pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA OrElse pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI Then
                     If listaValoriByUso.Item(titolo1).Item(iDAT).TipoOpaca = pStruttura.TipoOpaca Then
                         listaValoriByUso.Item(titolo1).Insert(iDAT, pStruttura)
                         trovato = True
@@ -165,7 +165,7 @@ Partial Class ctrSELEZIONE_Strutture
                     End If
                 End If
 
-                If pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA Then
+                If pStruttura.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                     If listaValoriByUso.Item(titolo1).Item(iDAT).TipoPrecalcolata = pStruttura.TipoPrecalcolata Then
                         listaValoriByUso.Item(titolo1).Insert(iDAT, pStruttura)
                         trovato = True
@@ -205,7 +205,7 @@ Partial Class ctrSELEZIONE_Strutture
             ' a group falls in the same branch of the Select Cases below.
             Select Case riga.Value(0).Tipo
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
                     TitoloUnita = "Struttura"
                     larghezzaPrimaColonna = 200
                     larghezzaGenericaColonna = 170
@@ -221,7 +221,7 @@ Partial Class ctrSELEZIONE_Strutture
                     larghezzaPrimaColonna = 225
                     larghezzaGenericaColonna = 195
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     TitoloUnita = "Ponte termico"
                     unitMisura = "[W/mK]"
                     ' Thermal bridges are linear. Their value is ψ in W/mK and they have no area
@@ -257,7 +257,7 @@ Partial Class ctrSELEZIONE_Strutture
 
             Select Case riga.Value(0).Tipo
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
                     If Not raggruppaByTipo Then headerCell = stampa_cella(datarowH, "Tipo", 50)
                     headerCell = stampa_cella(datarowH, "S [mm]", 50)
                     headerCell = stampa_cella(datarowH, "A " & unitArea, 50)
@@ -269,7 +269,7 @@ Partial Class ctrSELEZIONE_Strutture
                     headerCell = stampa_cella(datarowH, "H [cm]", 50)
                     headerCell = stampa_cella(datarowH, titolo1 & " " & unitMisura, 50)
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     headerCell = stampa_cella(datarowH, titolo1 & " " & unitMisura, 50)
 
             End Select
@@ -295,7 +295,7 @@ Partial Class ctrSELEZIONE_Strutture
 
                 Select Case riga.Value(iStr).Tipo
 
-                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VERSO_TERRENO, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.COMP_CLIENTI
                         If Not raggruppaByTipo Then headerCell = stampa_cella(datarow, pStruttura.Tag, 50)
                         headerCell = stampa_cella(datarow, pStruttura.spessore.ToString("N1"), 50)
                         TitoloUnita = "-"
@@ -309,7 +309,7 @@ Partial Class ctrSELEZIONE_Strutture
                         headerCell = stampa_cella(datarow, pStruttura.Base.ToString("N0"), 50)
                         headerCell = stampa_cella(datarow, pStruttura.altezza.ToString("N0"), 50)
                         headerCell = stampa_cella(datarow, pStruttura.U.ToString("N3"), 50)
-                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         headerCell = stampa_cella(datarow, pStruttura.U.ToString("N3"), 50)
 
                 End Select

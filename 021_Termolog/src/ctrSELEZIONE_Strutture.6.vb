@@ -259,7 +259,7 @@ Partial Class ctrSELEZIONE_Strutture
             Select Case str.Tipo
                 Case E_TIPO_STRUTTURA.Finestra
                     ident = String.Format("{0}", tbFINESTRA)
-                Case E_TIPO_STRUTTURA.Opaca
+                Case E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     ident = String.Format("{0}", tbOPACA)
                     ' Underground opaque structures are skipped and keep whatever indicator they
                     ' already have.
@@ -270,7 +270,7 @@ Partial Class ctrSELEZIONE_Strutture
                 ' opaque ones.
                 Case E_TIPO_STRUTTURA.OpacaVersoLocaleNonRiscaldato
                     ident = String.Format("{0}", tbOPACA)
-                Case E_TIPO_STRUTTURA.Precalcolata
+                Case E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     ident = String.Format("{0}", tbPRECALCOLATA)
                 Case E_TIPO_STRUTTURA.OpacaControTerra
                     ident = String.Format("{0}", tbSTRUVSTERRENO)

@@ -625,7 +625,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         isfem = sqlreader("FEM")
                         Dim nodep As New DevComponents.AdvTree.Node
                         nodep.Style = pStyleNorm
-                        strUtilizzata = StrutturaUsataRelazione(sqlreader("Id"), clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
+                        strUtilizzata = StrutturaUsataRelazione(sqlreader("Id"), clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
                         If Inutilizzate Then
                             If Not strUtilizzata Then
                                 nodep.Style = pStyleBlue
@@ -865,7 +865,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     idstruttTMP1 = sqlreader("Id")
                     Dim nodep As New DevComponents.AdvTree.Node
                     nodep.Style = pStyleNorm
-                    strUtilizzata = StrutturaUsataRelazione(sqlreader("Id"), clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
+                    strUtilizzata = StrutturaUsataRelazione(sqlreader("Id"), clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, collezioneDispersioni, collezioneDispersioni_DispersioniDiZonaNON)
                     If Inutilizzate Then
                         If Not strUtilizzata Then
                             nodep.Style = pStyleBlue

@@ -25,7 +25,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StruturaFinestraUsata(IDstru)
 
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StruturaPonteUsata(IDstru)
 
                 ' Terminal and opaque structures are both looked up among the opaque structures in
@@ -33,7 +33,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TERMINALE, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACO
 
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StrutturaOpacaUsata(IDstru)
-                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+                Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     StrutturaUsataRelazione = Archivi.ClGlobal.edificio.StruturaPrecalcolataUsata(IDstru)
 
                 Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TERRENO

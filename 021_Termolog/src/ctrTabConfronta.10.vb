@@ -123,7 +123,7 @@ Partial Public Class ctrTabConfronta
                             ' is looked up as IntraParticella with the sign flipped.
                             If pstit.IdDopo > 0 Then
                                 ' 2021-02-25 mi è capitato che sia partito con un intervento su zona non riscaldata e non sia esistente la struttura Comune NonVentilata nell'estratto dall'archivio del computo
-                                pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, pstit.IdDopo)
+                                pStruttura = pProgettoCorrente.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, pstit.IdDopo)
 
                                 'se la struttura non esiste la cerco fra le comuni non ventilate
                                 '2023-06-06 la seconda soluzione copriva per intervento ad un commerciale lato ZNR
@@ -223,7 +223,7 @@ Partial Public Class ctrTabConfronta
                         ' Vertical or horizontal opaque cost is also added to both the under-25%
                         ' and the over-25% totals. LatoZonaNonRiscaldata counts as horizontal. The
                         ' mismatching category is zeroed once the loop ends.
-                        If pStruttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Opaca Then
+                        If pStruttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
 
                             Select Case pStruttura.TipoOpaca
                                 Case clProprietaProgetto.E_TIPO_OPACA.Verticale

@@ -70,7 +70,7 @@ Partial Public Class frmIbrido
             If RadioPompaCompressioneVaporeRisc.Checked OrElse RadioPompaCompressioneVaporeRev.Checked Then
                 Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE
             Else
-                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             End If
         End Get
     End Property
@@ -93,7 +93,7 @@ Partial Public Class frmIbrido
             If RadioPompaCompressioneVaporeRaff.Checked OrElse RadioPompaCompressioneVaporeRev.Checked Then
                 Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE
             Else
-                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             End If
         End Get
     End Property
@@ -483,10 +483,10 @@ Partial Public Class frmIbrido
         chkPreferiti.Checked = Programma.Get_WizardSoloGeneratoriPreferiti
         chkPreferiti.Tag = ""
 
-        RadioPompaAssorbimentoFuocoDirettoRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
+        RadioPompaAssorbimentoFuocoDirettoRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
         RadioPompaCompressioneVaporeRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RAFFRESCAMENTO)
 
-        RadioPompaAssorbimentoFuocoDirettoRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+        RadioPompaAssorbimentoFuocoDirettoRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
         RadioPompaCompressioneVaporeRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_COMPRESSIONE_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
 
         Strumenti.clStrumenti.InitNumericUpDownAnno(txtAnnoInstallazione)

@@ -73,7 +73,7 @@ Partial Public Class frmImportaDispersioniExcel
                 ' structure the row named. Entry 12 on structure 40 gives "12_40".
                 elem.TAG = CType(numDispersione, String) & "_" & elem.IDStruttura.ToString
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 ' Rows flagged for deduction get tipo 3, others 2. Bridges are always 2.
                 If detrazione = True Then
                     elem.tipo = 3
@@ -183,7 +183,7 @@ Partial Public Class frmImportaDispersioniExcel
                 elem.Codice = "PV" & tempTAG
                 elem.TAG = CType(numDispersione, String) & "_" & elem.IDStruttura.ToString
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 If detrazione = True Then
                     elem.tipo = 3
                 Else
@@ -229,7 +229,7 @@ Partial Public Class frmImportaDispersioniExcel
                 elem.Codice = "CO" & tempTAG
                 elem.TAG = CType(numDispersione, String) & "_" & elem.IDStruttura.ToString
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 If detrazione = True Then
                     elem.tipo = 3
                 Else
@@ -273,7 +273,7 @@ Partial Public Class frmImportaDispersioniExcel
                 elem.Codice = "PO" & tempTAG
                 elem.TAG = CType(numDispersione, String) & "_" & elem.IDStruttura.ToString
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 If detrazione = True Then
                     elem.tipo = 3
                 Else
@@ -315,7 +315,7 @@ Partial Public Class frmImportaDispersioniExcel
                 elem.Codice = "CA" & tempTAG
                 elem.TAG = CType(numDispersione, String) & "_" & elem.IDStruttura.ToString
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 If detrazione = True Then
                     elem.tipo = 3
                 Else
@@ -358,7 +358,7 @@ Partial Public Class frmImportaDispersioniExcel
                 elem.Codice = "SO" & tempTAG
                 elem.TAG = CType(numDispersione, String) & "_" & elem.IDStruttura.ToString
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Precalcolata
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 If detrazione = True Then
                     elem.tipo = 3
                 Else
@@ -465,7 +465,7 @@ Partial Public Class frmImportaDispersioniExcel
                     Next
                 End If
                 elem.U = U
-                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico
+                elem.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 elem.tipo = 2
                 elem.Verso = verso
                 elem.Direzione = verificaOrientamento(orientamento)

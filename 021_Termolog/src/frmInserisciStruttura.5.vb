@@ -220,7 +220,7 @@ Partial Public Class frmInserisciStruttura
         On Error Resume Next
         Dim vVietato As Boolean = False
         Select Case strutturaAttuale_Tipo
-            Case E_TIPO_STRUTTURA.PONTE_TERMICO, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
+            Case E_TIPO_STRUTTURA.PONTE, clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 vVietato = True
             Case Else
                 If p_disp_di_EdificioConfinanteRiscaldato = True Then
@@ -410,7 +410,7 @@ Partial Public Class frmInserisciStruttura
 
             Case E_TIPO_STRUTTURA.Finestra
 
-            Case E_TIPO_STRUTTURA.PONTE_TERMICO
+            Case E_TIPO_STRUTTURA.PONTE
 
             Case E_TIPO_STRUTTURA.FINESTRA
 
@@ -427,7 +427,7 @@ Partial Public Class frmInserisciStruttura
 
         ' Thermal bridges have a linear transmittance (W/mK), other elements an areal one (W/m²K).
         ' The value is shown with three decimals, e.g. 0.2345 shows as 0.235.
-        lblInfoSTRUTTURA.Text = strutturaAttuale.Nome.ToUpper & " - U: " & Format(strutturaAttuale.U, "#,##0.000") & IIf(strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PONTE_TERMICO, " W/mK", " W/m²K")
+        lblInfoSTRUTTURA.Text = strutturaAttuale.Nome.ToUpper & " - U: " & Format(strutturaAttuale.U, "#,##0.000") & IIf(strutturaAttuale.Tipo = E_TIPO_STRUTTURA.PONTE, " W/mK", " W/m²K")
         lblInfoSTRUTTURA.Text = lblInfoSTRUTTURA.Text & My.Resources._Tipologia
         lblInfoSTRUTTURA.Text = lblInfoSTRUTTURA.Text & clProprietaProgetto.Stringa_TipologiaStruttura(strutturaAttuale)
         lblInfoSTRUTTURA.Text = lblInfoSTRUTTURA.Text & My.Resources._Verso0 & strutturaAttuale.verso
@@ -523,7 +523,7 @@ Partial Public Class frmInserisciStruttura
                     txtAreaSingola.TextBox.Value = vAreaSingolaNetta
 
                 End If
-            Case E_TIPO_STRUTTURA.PONTE_TERMICO, E_TIPO_STRUTTURA.STRU_VS_TERRENO
+            Case E_TIPO_STRUTTURA.PONTE, E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 vAreaSingola = txtAreaSingola.TextBox.Value
                 vAreaSingolaNetta = txtAreaNetta.TextBox.Value
             Case E_TIPO_STRUTTURA.Copertura, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA

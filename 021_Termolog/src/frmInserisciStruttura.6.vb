@@ -476,7 +476,7 @@ Partial Public Class frmInserisciStruttura
         Select Case strutturaAttuale.Tipo
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 exit_ = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case strutturaAttuale.TipoOpaca

@@ -225,7 +225,7 @@ Partial Public Class frmInserisciStrutturaIG
         Dim vietati As Boolean = False
 
         Select Case strutturaAttuale_Tipo
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO,
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE,
             Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                 Return True
 

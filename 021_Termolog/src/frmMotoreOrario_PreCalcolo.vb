@@ -916,12 +916,12 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                         If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.finestra Then
                         ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
-                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Then
+                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                             ' Only ponte_termico entries facing "Esterno" add U × AreaNetta to
                             ' H_tb. The other types add nothing. Example: U 0.2 over 15 gives
                             ' 3.
                             H_tb += dispersione.U * dispersione.AreaNetta
-                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata Then
+                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
 
                         End If
                     End If
@@ -1143,9 +1143,9 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                     If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.finestra Then
                     ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Verticale Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.copertura Then
 
-                    ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Then
+                    ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                         H_tb += dispersione.U * dispersione.AreaNetta
-                    ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata Then
+                    ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
 
                     End If
                 End If
@@ -1407,10 +1407,10 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                             Else
                                 ' ponte_termico entries build no structure. Their U × A goes
                                 ' into general.H_tb instead.
-                                If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Then
+                                If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
 
                                 Else
-                                    If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata Then
+                                    If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                                         If Not dictionaryPRECALCOLATE.ContainsKey(dispersione.IDStruttura) Then
                                             precalcolataCorrente = New Precalcolata
                                             precalcolataCorrente.RetrieveFromId(file_database, dispersione.IDStruttura, Nothing)
@@ -1449,7 +1449,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
                         ' Centroid and orientation vectors are copied for every external entry
                         ' except ponte_termico and terra.
-                        If Not (dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.ponte_termico Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.terra) Then
+                        If Not (dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Or dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.terra) Then
                             [structure].xBari = dispersione.xBari 'modificato 31 10 2018
                             [structure].yBari = dispersione.yBari 'modificato 31 10 2018
                             [structure].zBari = dispersione.zBari
@@ -1597,7 +1597,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                 ' Internal precalcolata entries are merged the same way in a
                                 ' separate dictionary, so an opaque and a precalcolata with
                                 ' the same id never combine.
-                                If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata Then
+                                If dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
 
                                     If Not dictionaryPRECALCOLATE.ContainsKey(dispersione.IDStruttura) Then
                                         precalcolataCorrente = New Precalcolata
@@ -1806,7 +1806,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                                             [structure].Sonda = dispersione.Sonda
                                             [structure].Codice = dispersione.Codice
                                             MotoreOrario.structures.Add([structure])
-                                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata Then
+                                        ElseIf dispersione.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
 
                                             If Not dictionaryPRECALCOLATE.ContainsKey(dispersione.IDStruttura) Then
                                                 precalcolataCorrente = New Precalcolata

@@ -407,12 +407,12 @@ Public Class frmSACE_ER_2016
             i = ClGlobal.prog.IstanzaProprieta.gb_Strutture(idstruttura).id
 
             Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(idstruttura).Tipo
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
                     ' This pass handles only windows, so they appear at the top of the grid. The
                     ' second pass checks each structure's own type.
-                    If collezioneDispersioni.GetDispersioniStruttura(i, clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO).Count = 0 AndAlso _
-                        collezioneDispersioniNon.GetDispersioniStruttura(i, clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO).Count = 0 Then
+                    If collezioneDispersioni.GetDispersioniStruttura(i, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA).Count = 0 AndAlso _
+                        collezioneDispersioniNon.GetDispersioniStruttura(i, clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA).Count = 0 Then
                         Continue For
                     End If
 
@@ -527,7 +527,7 @@ Public Class frmSACE_ER_2016
 
                     End Select
 
-                Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                     Select Case ClGlobal.prog.IstanzaProprieta.gb_Strutture(idstruttura).TipoPrecalcolata
                         Case clProprietaProgetto.E_TIPO_PRECALCOLATA.CHIUSURA_OPACA_SUPERIORE
                             gridStrutture.RowCount += 1

@@ -234,7 +234,7 @@ Partial Public Class frmTermolog
             b = True
             For i As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
                 With progettoCorrente.IstanzaProprieta.gb_Strutture(i)
-                    If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA Then
+                    If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                         If butParent Is Nothing Then
                             butParent = New ButtonItem
                             butParent.Name = "mnuPRE"

@@ -340,7 +340,7 @@ Partial Public Class frmTermolog
             Case E_QUALE_STRUTTURA.E_PONTE
 
                 If Archivio = False Then
-                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, CInt(Id))
+                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, CInt(Id))
                 End If
 
                 If PonteTermico.isFromAbaco(CInt(Id), nomeDB) Then
@@ -361,7 +361,7 @@ Partial Public Class frmTermolog
 
             Case E_QUALE_STRUTTURA.E_PRECALCOLATA
                 If Archivio = False Then
-                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA, CInt(Id))
+                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, CInt(Id))
                 End If
                 Using f As New frm_Precalcolate(Id, Archivio, Me, utilizzataNellaTabella, oggettoDispersioni, E_QUALE_STRUTTURA.E_PARETE, -1, "")
                     f.ShowDialog()

@@ -286,7 +286,7 @@ Partial Public Class frmTermolog
             ' and files the button into one list. When the grouped layout applies and a path
             ' exists, the button goes into a folder instead of the flat list.
             Select Case str.Tipo
-                Case E_TIPO_STRUTTURA.Ponte_termico
+                Case E_TIPO_STRUTTURA.PONTE
                     '===================================================================
                     If elencoStruttureConsigliate IsNot Nothing Then
                         If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Porte_finestre_balconi) Then

@@ -806,7 +806,7 @@ Public Class frm_Categoria_Funzionamento_Generatore
                     If cmbBackup.Enabled Then
                         TrovaElementoInCombo(frm.idSelezione, cmbBackup)
                     End If
-                Case E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
+                Case E_SISTEMA_GENERAZIONE.POMPADICALORE
                     If cmbPDC1.Visible Then
                         TrovaElementoInCombo(frm.idSelezione, cmbPDC1)
                     End If

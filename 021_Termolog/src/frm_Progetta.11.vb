@@ -141,7 +141,7 @@ Partial Public Class frm_Progetta
         Select Case cmbTipo.Text
             Case "Parete"
                 cmbDisposizione.SelectedIndex = 1
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.parete)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.parete)
                 ' Walls force the second adjacent-environment entry and lock it. Floors and
                 ' ceilings reset to the first entry and unlock it.
                 cmbAmbienteConfinante_11300.SelectedIndex = 1
@@ -150,22 +150,22 @@ Partial Public Class frm_Progetta
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1
                 PanelArea.Visible = True
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.porta)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.porta)
             Case "Cassonetto"
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.cassonetto)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.cassonetto)
             Case "Vetro"
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE)
             Case "Pavimento", "Soffitto"
                 cmbDisposizione.SelectedIndex = 0
                 cmbColore.SelectedIndex = -1
                 If cmbTipo.Text = "Soffitto" Then
-                    riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.soffitto)
+                    riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.soffitto)
                 Else
-                    riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.pavimento)
+                    riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.pavimento)
                 End If
                 cmbAmbienteConfinante_11300.SelectedIndex = 0
                 cmbAmbienteConfinante_11300.Enabled = True
@@ -181,7 +181,7 @@ Partial Public Class frm_Progetta
                 End If
                 cmbDisposizione.SelectedIndex = 0
 
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.opaca, clProprietaProgetto.E_TIPO_OPACA.copertura)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.copertura)
             Case Else
                 riempiComboVerso()
         End Select

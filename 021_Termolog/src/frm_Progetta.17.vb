@@ -368,24 +368,24 @@ Partial Public Class frm_Progetta
                 ' Only a wall with chkMuroTrombe checked passes True as the fifth argument. Any
                 ' type not listed leaves the combo unchanged.
                 If Me.chkMuroTrombe.Checked Then
-                    ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Parete, , True, False)
+                    ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Parete, , True, False)
                 Else
-                    ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Parete, , False, False)
+                    ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Parete, , False, False)
                 End If
 
             Case "Porta"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Porta, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Porta, , False, False)
             Case "Cassonetto"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Cassonetto, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Cassonetto, , False, False)
 
             Case "Vetro"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.E_ELEMENTOTRASPARENTE, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.E_ELEMENTOTRASPARENTE, , False, False)
             Case "Pavimento"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Pavimento, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Pavimento, , False, False)
             Case "Soffitto"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Soffitto, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Soffitto, , False, False)
             Case "Copertura"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.Opaca, E_TIPO_OPACA.Copertura, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Copertura, , False, False)
 
         End Select
     End Sub

@@ -339,7 +339,7 @@ Partial Public Class frm_Progetta
 
         If LavoroSuArchivioGenerale = False And StrutturaUtilizzataNelleDispersioni Then
 
-            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, IDStruttura)
+            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDStruttura)
 
         End If
 

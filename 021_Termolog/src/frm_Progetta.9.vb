@@ -740,7 +740,7 @@ Partial Public Class frm_Progetta
                 'è opportuno cancellare l'elemento dal db pdr
 
                 If StrutturaUtilizzataNelleDispersioni Then
-                    frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(oggettoDispersioni, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, IDStruttura, cmbTipo.Text = "Vetro")
+                    frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(oggettoDispersioni, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDStruttura, cmbTipo.Text = "Vetro")
 
                 End If
 

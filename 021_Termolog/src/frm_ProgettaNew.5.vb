@@ -265,7 +265,7 @@ Partial Public Class frm_ProgettaNew
             ' place.
             If memoFid = False AndAlso LavoroSuArchivioGenerale = False AndAlso pCopia = False Then
                 If StrutturaUtilizzataNelleDispersioni = True Then
-                    frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(oggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, IDStruttura, pStruttura.Tipo = "Vetro")
+                    frmTermolog.DISPERSIONI_AggiornaTabellaConStrutturaModificata(oggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDStruttura, pStruttura.Tipo = "Vetro")
                 End If
             End If
 

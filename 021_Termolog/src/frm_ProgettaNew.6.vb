@@ -363,7 +363,7 @@ Partial Public Class frm_ProgettaNew
         ' A structure used in this project's dispersions is also removed from the dispersion
         ' table. This step never runs on the general archive.
         If Not LavoroSuArchivioGenerale And StrutturaUtilizzataNelleDispersioni Then
-            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca, IDStruttura)
+            frmTermolog.DISPERSIONI_EliminaStrutturaDaTabella(oggettoDispersioni, TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, IDStruttura)
         End If
 
         Return True

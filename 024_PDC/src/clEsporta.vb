@@ -480,7 +480,7 @@ Public Class clEsporta
 
             If CodiceAcceso = "SE" Then
                 'serramenti
-                Dispers_.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+                Dispers_.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
             Else
                 'non è serramenti

@@ -55,8 +55,7 @@ Namespace Elementi
             KEROSENE
             KEROSENE_RISCALD
             LEGNA
-            OLIO_COMBUSTIBILE
-            Olio_Denso_BTZ
+            Olio_Denso_BTZ = 27
             Olio_Denso_Metano
             TERMOCOPPIA
             altro
@@ -150,15 +149,11 @@ Namespace Elementi
             CALDAIA_COMBINATA
             CALDAIA_RISCALDAMENTO
             CALDAIA_RISCALDAMENTO_SPECIFICO
-            COGENERAZIONE
-            GENERATORE_ARIA_CALDA
+            GENERATORE_ARIA_CALDA = 19
             INVOLUCRO_STAGNO
-            POMPA_DI_CALORE
-            SCALDA_ACQUA
+            SCALDA_ACQUA = 22
             SOLO_ACQUA_CALDA
             TERMOCOPPIA
-            ' named by part 017 (the plant report)
-            pdcalore = 25
         End Enum
         Public Enum E_TIPOLOGIA_GEN
             ''' <summary>

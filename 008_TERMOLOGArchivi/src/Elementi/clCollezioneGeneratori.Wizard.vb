@@ -50,7 +50,7 @@ Namespace Elementi
 
         Public Function GetGeneratori_Cogenerazione(soloVisibili As Boolean, Centrale As cl_CentraleTermica, soloPreferiti As Boolean, ValoreMin As Single, ValoreMax As Single) As clCollezioneGeneratori
             Return Seleziona(soloVisibili, soloPreferiti, ValoreMin, ValoreMax,
-                             Function(g) (g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE OrElse g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.COGENERAZIONE) AndAlso
+                             Function(g) (g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE OrElse g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE) AndAlso
                                  ServeServizi(g, Centrale.Serve_H, False, Centrale.Serve_W))
         End Function
 
@@ -66,7 +66,7 @@ Namespace Elementi
         End Function
 
         Private Shared Function EPompaDiCalore(g As Generatore) As Boolean
-            Return g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE OrElse g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
+            Return g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE OrElse g.SistemaGenerazione = Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
         End Function
 
         ''' <summary>Burners of gas or liquid fuel: boilers, gas convectors and water heaters, hot-air generators.</summary>

@@ -111,8 +111,6 @@ Namespace ElementiGrafici
             aggetto_O = 67
             aggetto_V = AGGETTOV
             altro = 68
-            E_COLLEGA = 69
-            E_PROVIENE = 70
             E_T_DINAMICO = 71
             E_VENTILCONVETTORE_DINAMICO = 72
             Geotermico = 73

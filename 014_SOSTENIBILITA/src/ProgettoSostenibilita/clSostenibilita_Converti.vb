@@ -362,7 +362,7 @@ Public Class clSostenibilita_Converti
                             Case 4, 5
                                 ' This branch writes no record to the report database. The
                                 ' generator is stored only by the XML save after the outer Select.
-                                genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+                                genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                 CType(genConversione, clPompaDiCalore).TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.Acqua
                                 CType(genConversione, clPompaDiCalore).TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.riscaldamentoIverno
                                 CType(genConversione, clPompaDiCalore).TemperaturaMandataProgetto = 50
@@ -381,10 +381,10 @@ Public Class clSostenibilita_Converti
 
 
                         'generatore pdC
-                        Dim gen As New clPompaDiCalore(clGlobal.folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+                        Dim gen As New clPompaDiCalore(clGlobal.folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                         gen.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.riscaldamentoIverno
                         gen.TipoPompa = clPompaDiCalore.E_TipoPompa.ariaacqua
-                        generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                        generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                         gen.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Elettrica
                         ' The sink temperature is 45 for hot water only. Any generator that heats
                         ' uses 50.
@@ -423,7 +423,7 @@ Public Class clSostenibilita_Converti
                         ' Type 6 gets a default heat pump with no further settings. Type 7 gets an
                         ' electric generator.
                         If generatoreS.Tipo = 6 Then
-                            genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+                            genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                         Else
                             'generatore elettrico
                             genConversione = New clGeneratore_EnergiaElettrica(folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)

@@ -234,12 +234,12 @@ Public Class clCongruitàIntervento
                                         strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, .IdPrima, Nothing)
                                         _isTerra = False
                                     Case Else
-                                        strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, .IdPrima, Nothing)
+                                        strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, .IdPrima, Nothing)
                                         _isTerra = (strut.TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.VERTICALE_CONF_NON_RISCALDATO AndAlso
                                                     strut.TipoOpaca <> clProprietaProgetto.E_TIPO_OPACA.ORIZZONTALE_T_CONF_NON_RISCALDATO)
                                 End Select
                             Else
-                                strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.OPACA_PRECALCOLATA, Math.Abs(.IdPrima), Nothing)
+                                strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, Math.Abs(.IdPrima), Nothing)
                                 _isTerra = (strut.TipoPrecalcolata <> clProprietaProgetto.E_TIPO_PRECALCOLATA.VERTICALE_T_CONF_NON_RISCALDATO)
                             End If
 
@@ -255,7 +255,7 @@ Public Class clCongruitàIntervento
                                              Sostituzione.E_TIPO_STRUTTURAS.FINESTRE_VERTICALI,
                                              Sostituzione.E_TIPO_STRUTTURAS.VETRATE_VERTICALI
                                         Case Else
-                                            strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, .IdDopo, Nothing)
+                                            strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, .IdDopo, Nothing)
                                             If scenario.ValutazioneDetrazioni.DatiInput.NrUI > 1 AndAlso strut.Insufflaggio = 2 Then _isTerra = False
                                     End Select
                                 End If

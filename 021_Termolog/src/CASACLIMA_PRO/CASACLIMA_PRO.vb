@@ -327,7 +327,7 @@ Public Class clCASACLIMA_PRO_Dispersioni
 		For Each zona In Zone
 			For Each d In Me(zona.id)
 				Select Case d.tipoStrutt
-					Case clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+					Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 						' DaCalcolare records accepted structure IDs, so each structure is checked
 						' against the floor types only once.
 						If Not DaCalcolare.Contains(d.IDStruttura) Then   '' si potrebbe usare la modalit+ per vetri=riferimento  per le altre no

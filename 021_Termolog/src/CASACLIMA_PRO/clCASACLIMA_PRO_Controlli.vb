@@ -45,7 +45,7 @@ Namespace CASACLIMA_PRO
                     ' structures marked transparent or ignored are left out of the uniqueness
                     ' check.
                     If _wd.tipo = Edificio.clDispersione_11300.E_TIPO_DISPERSIONE.Adiacenza Then Continue For
-                    If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Ponte_Termico Then Continue For
+                    If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Continue For
                     If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Parete_Opaca Then
                         If ClGlobal.VERSO_DaStringaAEnum(_wd.Verso) = ClGlobal.E_VERSO.AltriAmbienti Then Continue For
 

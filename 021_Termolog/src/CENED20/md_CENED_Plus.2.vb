@@ -261,7 +261,7 @@ Partial Module md_CENED_Plus
         dis.IDStruttura = idStruttura
 
         dis.U = U
-        dis.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Serramento
+        dis.tipoStrutt = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
         dis.tipo = 2
 
 

@@ -61,10 +61,10 @@ Partial Public Class Attestato
                     generatore.SalvaXML(genTabella.GUID_GEN)
                 ' UTA rows are handled by the heat pump class, and it is built with the
                 ' POMPA_DI_CALORE category for both.
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.UTA
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.UTA
                     Dim generatore As TERMOLOG.Archivi.clPompaDiCalore
                     generatore = New Archivi.clPompaDiCalore(Archivi.ClGlobal.folderTemp,
-                                         genTabella.GUID_CEN, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
+                                         genTabella.GUID_CEN, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
                     generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                     If genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)

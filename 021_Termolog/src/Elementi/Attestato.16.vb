@@ -96,7 +96,7 @@ Partial Public Class Attestato
                 biomassa.SalvaXML(genTabella.GUID_GEN)
             Case 4
 
-                Dim pdc As New clPompaDiCalore(ClGlobal.folderTemp, genTabella.GUID_CEN, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE)
+                Dim pdc As New clPompaDiCalore(ClGlobal.folderTemp, genTabella.GUID_CEN, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE)
                 pdc.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
                 pdc.AnnoInstallazione = genTabella.annoInstallazione
                 If Not String.IsNullOrEmpty(genTabella.annoManutenzione) Then pdc.AnnoManutenzione = genTabella.annoManutenzione

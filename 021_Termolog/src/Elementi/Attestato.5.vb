@@ -519,7 +519,7 @@ Partial Public Class Attestato
 
 
                                 ' Heat pumps are added with no check on the calculated values.
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_Calore
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     d4 = generatori(idx_G).Pn(False, False)
                                     EnElRinnovabiliBio.Add(d4)
 

@@ -101,8 +101,8 @@ Namespace Elementi
                 risultati_2013.CentraliTermiche_W(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia)
 
                 If Not UsoPompe_HW Then
-                    UsoPompe_HW = risultati_2013.CentraliTermiche_H(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore) OrElse _
-                        risultati_2013.CentraliTermiche_W(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore)
+                    UsoPompe_HW = risultati_2013.CentraliTermiche_H(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE) OrElse _
+                        risultati_2013.CentraliTermiche_W(0).generatori_XML.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE)
                 End If
             End If
 

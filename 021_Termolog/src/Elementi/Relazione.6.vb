@@ -273,7 +273,7 @@ Partial Public Class Relazione
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
                                             Dim generatori_DB As clGeneratore_DB = CenTer.generatori_DB.FindByGUID_XML(CenTer.generatori_XML(Generatore).GUID_XML)
                                             Dim Calcoli As Archivi.clGeneratore_Calcolo_2013 = CenTer.generatori_CALCOLO.FindBy_ID_DB(generatori_DB.ID)
-                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
                                                 i += 1
                                                 Qos_POMPE_FER_annuo = 0
                                                 ' generatori_CALCOLO is indexed by the same position
@@ -302,7 +302,7 @@ Partial Public Class Relazione
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
                                             Dim generatori_DB As clGeneratore_DB = CenTer.generatori_DB.FindByGUID_XML(CenTer.generatori_XML(Generatore).GUID_XML)
                                             Dim Calcoli As Archivi.clGeneratore_Calcolo_2013 = CenTer.generatori_CALCOLO.FindBy_ID_DB(generatori_DB.ID)
-                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
                                                 i += 1
                                                 Qos_POMPE_FER_annuo = 0
                                                 If CenTer.generatori_XML(Generatore).Serve_H Then Qos_POMPE_FER_annuo += CenTer.generatori_CALCOLO(Generatore).outH.Qos_POMPE_Stagionale
@@ -324,7 +324,7 @@ Partial Public Class Relazione
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
                                             Dim generatori_DB As clGeneratore_DB = CenTer.generatori_DB.FindByGUID_XML(CenTer.generatori_XML(Generatore).GUID_XML)
                                             Dim Calcoli As Archivi.clGeneratore_Calcolo_2013 = CenTer.generatori_CALCOLO.FindBy_ID_DB(generatori_DB.ID)
-                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
+                                            If CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Or CenTer.generatori_XML(Generatore).categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
                                                 i += 1
                                                 Qos_POMPE_FER_annuo = 0
                                                 Qos_POMPE_FER_annuo += CenTer.generatori_CALCOLO(Generatore).outW.Qos_POMPE_Stagionale

@@ -141,7 +141,7 @@ Public Class clWizard_ConfrontaSuperbonus
                     ' Only heat-losing opaque surfaces are counted. Windows, thermal bridges and
                     ' unheated spaces are skipped, as are surfaces facing heated zones, the same
                     ' zone or another unit.
-                    If strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VANO_NON_RISCALDATO Then
+                    If strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VANO_NON_RISCALDATO Then
                         If strutturaAttuale.versoEnum <> E_VERSO.ZONA_RISCALDATA AndAlso strutturaAttuale.versoEnum <> E_VERSO.STESSA_ZONA AndAlso strutturaAttuale.versoEnum <> E_VERSO.ALTRA_UNITA Then
                             ' da considerare
                             AnalizzaDispersione(i, strutturaAttuale)

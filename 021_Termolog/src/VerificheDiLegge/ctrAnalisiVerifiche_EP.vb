@@ -513,7 +513,7 @@ Namespace VerificheDiLegge
       Dim proprieta As clProprietaProgetto.STRUTTURA_STRUTTURE
 
       For Each struttura As VerificaUMedia.Struttura_VerificaU In verifica.Strutture
-        proprieta = prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO, struttura.ID, False)
+        proprieta = prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, struttura.ID, False)
 
         If proprieta Is Nothing Then Continue For
 
@@ -697,7 +697,7 @@ Namespace VerificheDiLegge
       ponti = New List(Of String)
 
       For Each key As Integer In dictPonti.Keys
-        If dispersioni.StrutturaDisperde(key, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO) Then
+        If dispersioni.StrutturaDisperde(key, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE) Then
           If dictPonti(key).PsiE < -2 Then
             ponti.Add(dictPonti(key).Nome)
           End If

@@ -476,14 +476,14 @@ Public Class ctrAnalisiVerifiche_Emilia
             SetMessaggioEtaGn(1, infoOggetto)
             Exit Sub
         End If
-        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse
+        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
             gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
             If verifica.Valore < 3.0# Then
                 SetMessaggioEtaGn(2, gen.NomeGeneratore)
                 Exit Sub
             End If
         End If
-        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore AndAlso
+        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE AndAlso
             gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
             If verifica.Valore < 0.8 Then
                 SetMessaggioEtaGn(3, gen.NomeGeneratore)
@@ -533,14 +533,14 @@ Public Class ctrAnalisiVerifiche_Emilia
             SetMessaggioEtaGn(5, infoOggetto)
             Exit Sub
         End If
-        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse
+        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
             gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
             If verifica.Valore < 3.0# Then
                 SetMessaggioEtaGn(6, gen.NomeGeneratore)
                 Exit Sub
             End If
         End If
-        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore AndAlso
+        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE AndAlso
             gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_ibrida Then
             If verifica.Valore < 0.8 Then
                 SetMessaggioEtaGn(7, gen.NomeGeneratore)

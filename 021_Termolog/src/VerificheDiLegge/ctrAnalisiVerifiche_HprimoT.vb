@@ -664,7 +664,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
             Dim pt As PonteTermico = dictPonti(id_pt)
             If pt.StrutturaOggettoIntervento Then
                 If pt.Categoria.ToLower = cat_PontiDiSerramento Then
-                    If dispersioni.StrutturaDisperde(id_pt, E_TIPO_STRUTTURA.PONTE_TERMICO) Then
+                    If dispersioni.StrutturaDisperde(id_pt, E_TIPO_STRUTTURA.PONTE) Then
                         ponte = pt.Nome
                         Return True
                     End If
@@ -687,7 +687,7 @@ Public Class ctrAnalisiVerifiche_HprimoT
         For Each id_pt As Integer In dictPonti.Keys
             Dim pt As PonteTermico = dictPonti(id_pt)
             If pt.StrutturaOggettoIntervento Then
-                If dispersioni.StrutturaDisperde(id_pt, E_TIPO_STRUTTURA.PONTE_TERMICO) Then
+                If dispersioni.StrutturaDisperde(id_pt, E_TIPO_STRUTTURA.PONTE) Then
                     ' The linear value PsiE is compared directly with the H'T limit.
                     If pt.PsiE > HTLim Then
                         ponte = pt.Nome

@@ -282,7 +282,7 @@ Partial Public Class ctrAnalisiVerifiche_Impianto
                 ' part of the intervention.
                 If gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
                 If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MACCHINA_FRIGORIFERA OrElse
-                  gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE Then
+                  gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
                     Dim pdc As clPompaDiCalore = gen
                     If pdc.Serve_H = True Then
                         ' The first heating heat pump that is not ON_OFF is enough to add the 5%

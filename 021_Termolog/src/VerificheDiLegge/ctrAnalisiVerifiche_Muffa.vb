@@ -338,7 +338,7 @@ Public Class ctrAnalisiVerifiche_Muffa
                         End If
 
 
-                    Case clProprietaProgetto.E_TIPO_STRUTTURA.precalcolata
+                    Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
 
                         If CalcoloTrasmittanze Then
 

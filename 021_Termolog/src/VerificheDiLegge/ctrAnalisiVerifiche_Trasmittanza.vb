@@ -270,7 +270,7 @@ Namespace VerificheDiLegge
                     If Tipologia = TipologiaStruttureU.Serramenti Then
                         SetMessaggio(5, Str_VerificaU.ToString)
                     Else
-                        If Str_VerificaU.Tipo = Archivi.Globale.GetEnumDescription(Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO) Then
+                        If Str_VerificaU.Tipo = Archivi.Globale.GetEnumDescription(Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE) Then
                             If ClGlobal.prog.SoloCERTIFICAZIONE Then
                                 If PonteSostituito(Str_VerificaU.ID) Then
                                     SetMessaggio(7, Str_VerificaU.ToString)
@@ -369,7 +369,7 @@ Namespace VerificheDiLegge
                     ' gb_Strutture is 1-based.
                     For i = 1 To .gb_numStrutture
                         With .gb_Strutture(i)
-                            If .Tipo <> clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO Then Continue For
+                            If .Tipo <> clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then Continue For
                             ' Uses dispersioni set by CaricaUI for the selected unit.
                             If Not dispersioni.StrutturaDisperde(.id, .Tipo) Then Continue For
                             If Archivi.Elementi.Finestra.Verifica_U(.id, NomeDB, connection) Then Return True

@@ -612,7 +612,7 @@ Public Class ctrGeneratore
                 cmbCombustibile.SelectedIndex = 0
             Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.GPL
                 cmbCombustibile.SelectedIndex = 3
-            Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIO_COMBUSTIBILE
+            Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE
                 cmbCombustibile.SelectedIndex = 2
         End Select
 

@@ -452,7 +452,7 @@ Public Class ctrGeneratoreCamino
                     Me.cmbTipoGeneratore.SelectedIndex = 13
                 Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
                     Me.cmbTipoGeneratore.SelectedIndex = 13
-                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPA_DI_CALORE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
                     Me.cmbTipoGeneratore.SelectedIndex = 13
                 Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.TELERISCALDAMENTO
                     Me.cmbTipoGeneratore.SelectedIndex = 13

@@ -22,7 +22,7 @@ Public Class ctrGeneratoreMotore
                 Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.ALTRO_CENTRALE
                     cmbTipoGeneratore.SelectedIndex = 9
 
-                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.COGENERAZIONE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE
                     cmbTipoGeneratore.SelectedIndex = 13
 
                 Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.CALDAIA_COMBINATA

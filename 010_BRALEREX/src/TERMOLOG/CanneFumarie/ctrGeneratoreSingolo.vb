@@ -818,7 +818,7 @@ Public Class ctrGeneratoreSingolo
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.METANO
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.LEGNA
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.LEGNA_30
-            Case Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIO_COMBUSTIBILE
+            Case Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.OLIO_2_S
         End Select
 

@@ -1067,9 +1067,9 @@ Public Class ctrImportaEpiX_2
                         Select Case fabbricato.CentraliTermiche(nCT).generatori_XML(nG).categoria
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_TRADIEVLARIX
                                 generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.caldaia_temperatura_media
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_ELETTRICA
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                 generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.POMPADICALORE
-                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_CONDENSAZIONE
+                            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                 generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.CALDAIACONDENSAZIONE
                             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_A_BASSA_TEMPERATURA
                                 generatore.Tipo = Archivi.Contabilizzazione.Generatore.E_TIPO.caldaia_a_bassa_temperatura

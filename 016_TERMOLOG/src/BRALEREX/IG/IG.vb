@@ -299,7 +299,7 @@ Namespace TERMOLOG.IG
                     ' The selector is built only on the first visit, starting on opaque
                     ' structures. Later visits keep its current state.
                     If ctrSelettore1 Is Nothing Then
-                        MostraSelettore(clProprietaProgetto.E_TIPO_STRUTTURA.OPACA, 0, "")
+                        MostraSelettore(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, 0, "")
                     End If
                 Case GROUP_PROPRIETA
                     If OttimizzaPerImpianti Then

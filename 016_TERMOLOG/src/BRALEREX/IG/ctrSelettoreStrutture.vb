@@ -109,7 +109,7 @@ Public Class ctrSelettoreStrutture
                 If Not .Tipo = tipoStruttura Then Continue For
                 If btnPreferito.Checked AndAlso Not .Preferito Then Continue For
                 Select Case .Tipo
-                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
 
                         If btnScenario.Checked Then
                             If dMigliorate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Serramento) Then
@@ -140,7 +140,7 @@ Public Class ctrSelettoreStrutture
                             item.Group = listaStru.Groups(.percorso)
                         End If
                         listaItems.Add(item)
-                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                         If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                             If .TipoOpaca <> tipoOpaca Then Continue For
                             If btnScenario.Checked Then
@@ -174,7 +174,7 @@ Public Class ctrSelettoreStrutture
                         End If
 
 
-                        If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA Then
+                        If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                             If .TipoPrecalcolata <> tipoPrecalcolata Then Continue For
                             If btnScenario.Checked Then
                                 Dim TipoStr As Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS
@@ -246,7 +246,7 @@ Public Class ctrSelettoreStrutture
         Dim spazioLibero As Single = listaStru.Width - SystemInformation.VerticalScrollBarWidth
 
         spazioLibero -= ColumnHeader2.Width + ColumnHeader3.Width + ColumnHeader4.Width + ColumnHeader5.Width + ColumnHeader6.Width
-        If Not tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO Then spazioLibero += ColumnHeader3.Width
+        If Not tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then spazioLibero += ColumnHeader3.Width
 
         ' Below 100 the name column is forced to 200, so the columns may need horizontal
         ' scrolling.
@@ -254,7 +254,7 @@ Public Class ctrSelettoreStrutture
         ColumnHeader1.Width = spazioLibero
         ColumnHeader5.Text = "VERSO"
         Select Case tipoStruttura
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 ColumnHeader1.Text = "SERRAMENTO"
                 ColumnHeader2.Text = "L [cm]"
                 ColumnHeader3.Text = "H [cm]"
@@ -337,7 +337,7 @@ Public Class ctrSelettoreStrutture
     Public Sub SalvaOpzioni()
         On Error Resume Next
         Select Case tipoStruttura
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.SERRAMENTO
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Fin = Me.Preferite
                 Strumenti.Programma.opzioniGenerali.IG.Selettore_Migliorate_Fin = Me.Migliorate
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
@@ -355,7 +355,7 @@ Public Class ctrSelettoreStrutture
                         Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Cop = Me.Preferite
                         Strumenti.Programma.opzioniGenerali.IG.Selettore_Migliorate_Cop = Me.Migliorate
                 End Select
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case tipoPrecalcolata
                     Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE
                         Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Par = Me.Preferite

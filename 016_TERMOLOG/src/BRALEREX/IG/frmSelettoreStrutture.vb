@@ -90,7 +90,7 @@ Public Class frmSelettoreStrutture
                     Me.ctrSel = ctrSelFin
                     Me.Text = "Disegna un SERRAMENTO"
                 End If
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case tipoOpaca
                     ' From here on, each opaque case follows the window case. It creates the
                     ' control once, sets the type, precalculated type, favourites and
@@ -100,7 +100,7 @@ Public Class frmSelettoreStrutture
                             Me.ctrSelPar = New ctrSelettoreStrutture
                             Me.ctrSelPar.Dock = DockStyle.Fill
                             Me.PanelMain.Controls.Add(Me.ctrSelPar)
-                            Me.ctrSelPar.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                            Me.ctrSelPar.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Me.ctrSelPar.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete
                             Me.ctrSelPar.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Parete
                             Me.ctrSelPar.Preferite = Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Par
@@ -116,7 +116,7 @@ Public Class frmSelettoreStrutture
                             Me.ctrSelPav = New ctrSelettoreStrutture
                             Me.ctrSelPav.Dock = DockStyle.Fill
                             Me.PanelMain.Controls.Add(Me.ctrSelPav)
-                            Me.ctrSelPav.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                            Me.ctrSelPav.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Me.ctrSelPav.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Pavimento
                             Me.ctrSelPav.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Pavimento
                             Me.ctrSelPav.Preferite = Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Pav
@@ -134,7 +134,7 @@ Public Class frmSelettoreStrutture
                             Me.ctrSelSof = New ctrSelettoreStrutture
                             Me.ctrSelSof.Dock = DockStyle.Fill
                             Me.PanelMain.Controls.Add(Me.ctrSelSof)
-                            Me.ctrSelSof.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                            Me.ctrSelSof.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Me.ctrSelSof.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Divisorio_Verticale
                             Me.ctrSelSof.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Divisorio_Verticale
                             Me.ctrSelSof.Preferite = Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Sof
@@ -150,7 +150,7 @@ Public Class frmSelettoreStrutture
                             Me.ctrSelCop = New ctrSelettoreStrutture
                             Me.ctrSelCop.Dock = DockStyle.Fill
                             Me.PanelMain.Controls.Add(Me.ctrSelCop)
-                            Me.ctrSelCop.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                            Me.ctrSelCop.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Me.ctrSelCop.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Copertura
                             Me.ctrSelCop.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Copertura
                             Me.ctrSelCop.Preferite = Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Cop
@@ -167,7 +167,7 @@ Public Class frmSelettoreStrutture
                             Me.ctrSelPor = New ctrSelettoreStrutture
                             Me.ctrSelPor.Dock = DockStyle.Fill
                             Me.PanelMain.Controls.Add(Me.ctrSelPor)
-                            Me.ctrSelPor.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                            Me.ctrSelPor.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                             Me.ctrSelPor.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
                             Me.ctrSelPor.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Porta
                             Me.ctrSelPor.Preferite = Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Por
@@ -220,7 +220,7 @@ Public Class frmSelettoreStrutture
         Select Case tipoStruttura
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Superficiale
                 If Lucernari Then
-                    tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                    tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete
                     tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Parete
                     Lucernari = False
@@ -228,7 +228,7 @@ Public Class frmSelettoreStrutture
                     tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Superficiale
                     Lucernari = True
                 End If
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Lucernari = False
                 Select Case tipoOpaca
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete
@@ -265,12 +265,12 @@ Public Class frmSelettoreStrutture
                     Lucernari = False
                 Else
                     Lucernari = False
-                    tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+                    tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                     tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
                     tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Porta
                 End If
 
-            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Opaca
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case tipoOpaca
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Parete
                         Lucernari = True

@@ -617,13 +617,13 @@ Partial Public Class Helper_gbXML
                         Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Porta
                             tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PORT
                         Case Else
-                            tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FIN
+                            tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     End Select
 
                     Dim idTipo As Object = "const-" & ClGlobal.prog.IstanzaProprieta.DizionarioStrutture(CStr(CInt(tipo)) & "|" & DirectCast(Apertura, DevDept.Eyeshot.Entities.Entity).EntityData.idDb.ToString()).GUIDStruttura
 
                     ' The last argument is true only when the host surface is a Tetto.
-                    surface.Items(EndArray + contaOpening) = gbXML_GeneraAperture(ListaPuntiFin, idTipo, DirectCast(DirectCast(Apertura, Entities.Entity).EntityData, ElementiGrafici.Struttura), tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FIN, DirectCast(Apertura, DevDept.Eyeshot.Entities.Entity).EntityData.U, (DirectCast(Entita.EntityData, ElementiGrafici.Struttura).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Tetto))
+                    surface.Items(EndArray + contaOpening) = gbXML_GeneraAperture(ListaPuntiFin, idTipo, DirectCast(DirectCast(Apertura, Entities.Entity).EntityData, ElementiGrafici.Struttura), tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, DirectCast(Apertura, DevDept.Eyeshot.Entities.Entity).EntityData.U, (DirectCast(Entita.EntityData, ElementiGrafici.Struttura).Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.Tetto))
                     surface.ItemsElementName(EndArray + contaOpening) = GB_XML.ItemsChoiceType6.Opening
                     contaOpening = contaOpening + 1
                 Next

@@ -494,7 +494,7 @@ Partial Public Class IG
         VentilConvettore1.istanzaDisegno.Rotazione = Input_TrattaAngolo()
 
 
-        Dim elem As New Archivi.ElementiGrafici.Primitiva(Primitiva.ETIPO.E_COLLEGA, False, False)
+        Dim elem As New Archivi.ElementiGrafici.Primitiva(Primitiva.ETIPO.COLLEGA, False, False)
 
         VentilConvettore1.istanzaDisegno.SpessoreLinea = elem.Linea.Width
         VentilConvettore1.istanzaDisegno.ColoreFill = Color.Transparent
@@ -542,7 +542,7 @@ Partial Public Class IG
         VentilConvettore1.istanzaDisegno.LayerName = "Altro"
         VentilConvettore1.istanzaDisegno.Rotazione = Input_TrattaAngolo()
 
-        Dim elem As New Archivi.ElementiGrafici.Primitiva(Primitiva.ETIPO.E_PROVIENE, False, False)
+        Dim elem As New Archivi.ElementiGrafici.Primitiva(Primitiva.ETIPO.PROVIENE, False, False)
 
         VentilConvettore1.istanzaDisegno.SpessoreLinea = elem.Linea.Width
         VentilConvettore1.istanzaDisegno.ColoreFill = Color.Transparent

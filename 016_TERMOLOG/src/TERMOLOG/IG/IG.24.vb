@@ -93,13 +93,13 @@ Namespace TERMOLOG.IG
 			clHelperDBSqlCE.ApriConnessione(cs, fDB, True)
 
 			For Each idPav As Integer In pavimentiKZIdDb
-				dPavimento = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.PRECALCOLATA, idPav, False)
+				dPavimento = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, idPav, False)
 
 				trovata = False
 				' The first ceiling that matches on U, C, thickness and verso is taken as the
 				' pair, and the search stops there.
 				For Each idSof As Integer In soffittiKZIdDb
-					dSoffitto = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.PRECALCOLATA, idSof, False)
+					dSoffitto = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, idSof, False)
 
 					trovata = False
 					If Math.Abs(dPavimento.U - dSoffitto.U) < dS AndAlso Math.Abs(dPavimento.C - dSoffitto.C) < dS AndAlso Math.Abs(dPavimento.spessore - dSoffitto.spessore) < dS And dPavimento.verso = dSoffitto.verso Then
@@ -139,11 +139,11 @@ Namespace TERMOLOG.IG
 			Next
 
 			For Each idSof As Integer In soffittiKZIdDb
-				dSoffitto = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.PRECALCOLATA, idSof, False)
+				dSoffitto = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, idSof, False)
 
 				trovata = False
 				For Each idPav As Integer In pavimentiKZIdDb
-					dPavimento = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.PRECALCOLATA, idPav, False)
+					dPavimento = progettoCorrente.IstanzaProprieta.GetStruttura(E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, idPav, False)
 
 					trovata = False
 					If Math.Abs(dPavimento.U - dSoffitto.U) < dS AndAlso Math.Abs(dPavimento.C - dSoffitto.C) < dS AndAlso Math.Abs(dPavimento.spessore - dSoffitto.spessore) < dS And dPavimento.verso = dSoffitto.verso Then

@@ -307,7 +307,7 @@ Partial Public Class IG
 
             ' Bridge associations are linear, so h is forced to 1 and dimensione is the length
             ' alone.
-            If assFin.tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO Then
+            If assFin.tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                 assFin.h = 1
                 assFin.dimensione = L
                 pListaAssFinPonti.Add(assFin)
@@ -1116,7 +1116,7 @@ Partial Public Class IG
                                             ' m bridge linked 60|40 gives rows of 6 m and 4 m.
                                             ' Rows with a 0% share are skipped only when
                                             ' analizzaTutto is set.
-                                            Dim nuovoGUIDponte As Integer = Dispersioni_SalvaRiga(query_querysili3, connString, idZonaTT, idLocaleTT, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura * percLoc, .U, verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, False, 0, 0, 0, areaNet * percLoc, areaNet)
+                                            Dim nuovoGUIDponte As Integer = Dispersioni_SalvaRiga(query_querysili3, connString, idZonaTT, idLocaleTT, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura * percLoc, .U, verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, False, 0, 0, 0, areaNet * percLoc, areaNet)
                                             If nuovoGUIDponte > 0 Then dizioPontiGUID.Add(nuovoGUIDponte, .GUID)
                                         End If
 
@@ -1146,7 +1146,7 @@ Partial Public Class IG
                                 Else
                                     areaNet = areaStruttura
 
-                                    Dim nuovoGUIDponte = Dispersioni_SalvaRiga(query_querysili3, connString, .idZona, .idLocale, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura, .U, .Verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, False, 0, 0, 0, areaNet, areaNet)
+                                    Dim nuovoGUIDponte = Dispersioni_SalvaRiga(query_querysili3, connString, .idZona, .idLocale, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura, .U, .Verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, False, 0, 0, 0, areaNet, areaNet)
 
                                     dizioPontiGUID.Add(nuovoGUIDponte, .GUID)
 
@@ -1415,7 +1415,7 @@ Partial Public Class IG
                                 End If
                             End If
                             areaNet = areaStruttura
-                            Dim nuovoGUIDponte As Integer = Dispersioni_SalvaRigaNON(query_querysili3, connString, .IDZNR, .idLocale, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura, .U, .Verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, areaNet)
+                            Dim nuovoGUIDponte As Integer = Dispersioni_SalvaRigaNON(query_querysili3, connString, .IDZNR, .idLocale, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura, .U, .Verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, areaNet)
                             dizioPontiGUID.Add(nuovoGUIDponte, .GUID)
                             contMAX_assoFinestra_id += 1
 
@@ -1426,7 +1426,7 @@ Partial Public Class IG
                             areaStruttura = IIf(.MisuraManuale, .ValoreManualeUtente, himp)
                             areaNet = areaStruttura
 
-                            Dim nuovoGUIDponte = Dispersioni_SalvaRigaNON(query_querysili3, connString, .IDZNR, .idLocale, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura, .U, .Verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, areaNet)
+                            Dim nuovoGUIDponte = Dispersioni_SalvaRigaNON(query_querysili3, connString, .IDZNR, .idLocale, contMAX_assoFinestra_id, .Nome, .idDb, areaStruttura, .U, .Verso, .Orientamento, "-1", clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, .TabellaDB, pEdificio.Livelli(i).Strutture(j), False, 0, areaNet)
                             dizioPontiGUID.Add(nuovoGUIDponte, .GUID)
 
                             contMAX_assoFinestra_id += 1

@@ -40,7 +40,7 @@ Partial Public Class IG
         mystring = "|" & stru.Codice & "|" & nomes & "|" & CInt(stru.Tipo).ToString & "|" & stru.GUID & "|" & pEdificio.Livelli(stru.IdLivello).Nome & "|" & stru.IdLivello.ToString
         ' Thermal bridges may have k = 0. Any other type with k = 0 is rejected, marked Malata,
         ' and 0 is returned.
-        If k = 0 And tipo <> E_TIPO_STRUTTURA.PONTE_TERMICO Then
+        If k = 0 And tipo <> E_TIPO_STRUTTURA.PONTE Then
             Dispersioni_Avvertimenti_Add(My.Resources.La_struttura_ha_trasmittanza_n & mystring, stru.IdLivello)
             stru.Malata = True
             Return risD

@@ -434,7 +434,7 @@ Partial Public Class IG
         Dim p As clProviene
         For i = 0 To pImpianto.collOggetti.Count - 1
             Select Case pImpianto.collOggetti(i).TipoOggetto
-                Case clClasseBase.E_TIPO_OGGETTO.E_PROVIENE
+                Case clClasseBase.E_TIPO_OGGETTO.PROVIENE
                     p = pImpianto.collOggetti(i)
                     ' The first clProviene with the same link id wins. The view moves to its level
                     ' and zooms on it, skipping the redraw. With no match the drawing is only
@@ -454,7 +454,7 @@ Partial Public Class IG
         Dim c As clCollega
         For i = 0 To pImpianto.collOggetti.Count - 1
             Select Case pImpianto.collOggetti(i).TipoOggetto
-                Case clClasseBase.E_TIPO_OGGETTO.E_COLLEGA
+                Case clClasseBase.E_TIPO_OGGETTO.COLLEGA
                     c = pImpianto.collOggetti(i)
                     ' Mirror of the Collega lookup: the first clCollega sharing the link id is
                     ' shown on its own level.

@@ -287,7 +287,7 @@ Partial Public Class IG
             Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA
                 RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.VETRATA)
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.OPACA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case ss.TipoOpaca
                     Case clProprietaProgetto.E_TIPO_OPACA.MURO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.MURO)
@@ -306,7 +306,7 @@ Partial Public Class IG
 
                 End Select
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case ss.TipoPrecalcolata
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.MURO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.MURO)
@@ -363,7 +363,7 @@ Partial Public Class IG
                 If dbl Then txtElemento.Tag = E_MODO.E_INSERT_FINESTRASUP Else txtElemento.Tag = E_MODO.E_INSERT_FINESTRA
 
             ' VETRATA is handled like OPACA: the code is KS and the mode is chosen by TipoOpaca.
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, clProprietaProgetto.E_TIPO_STRUTTURA.OPACA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 txtElemento.Name = String.Format(txtElemento.Name, "KS", "", "")
                 Select Case ss.TipoOpaca
                     Case clProprietaProgetto.E_TIPO_OPACA.MURO
@@ -384,7 +384,7 @@ Partial Public Class IG
                 End Select
 
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 txtElemento.Name = String.Format(txtElemento.Name, "KZ", "", "")
 
                 Select Case ss.TipoPrecalcolata

@@ -39,7 +39,7 @@ Public Class ctrCurva
     ''' </summary>
     Public Sub New_Load()
         Dim mListaOggettiDisponibili As New clListaOggettiDisponibili
-        mListaOggettiDisponibili.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.eCurva)
+        mListaOggettiDisponibili.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.CURVA)
         ctrAdduzione.AggiornaElenco(mListaOggettiDisponibili, Me.cmbElementoArchivio, True)
 
         Mostra()

@@ -20,7 +20,7 @@ Public Class ctrGeneratore
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         RaiseEvent ViewGeneratori(Me, New Strumenti.EventArgsImpianti(0))
         pLista.Clear()
-        pLista.CaricaOggettiDisponibili(E_TIPO_OGGETTO.eGeneratore)
+        pLista.CaricaOggettiDisponibili(E_TIPO_OGGETTO.GENERATORE)
         Mostra()
         ' An injected id above zero replaces the stored one before the combo is positioned on it.
         If IdIniettato > 0 Then Oggetto.idDB = IdIniettato
@@ -107,7 +107,7 @@ Public Class ctrGeneratore
     End Sub
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Runs off the UI thread, so it only fills pLista and touches no control.
-        pLista.CaricaOggettiDisponibili(E_TIPO_OGGETTO.eGeneratore)
+        pLista.CaricaOggettiDisponibili(E_TIPO_OGGETTO.GENERATORE)
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.Enabled = True

@@ -23,7 +23,7 @@ Public Class ctrPontiAssociati
         lista.Items.Clear()
         If struttura Is Nothing OrElse ClGlobal.edificio Is Nothing Then Exit Sub
         For Each s As ElementiGrafici.Struttura In ClGlobal.edificio.Livelli(struttura.IdLivello).Strutture
-            If s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO AndAlso ("|" & s.GUIDStrutturaAssociata & "|").Contains("|" & struttura.GUID & "|") Then
+            If s.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE AndAlso ("|" & s.GUIDStrutturaAssociata & "|").Contains("|" & struttura.GUID & "|") Then
                 lista.Items.Add(New ListViewItem(s.Codice & " " & s.Nome) With {.Tag = s.GUID})
             End If
         Next

@@ -603,7 +603,7 @@ Namespace TERMOLOG.Impianti.Elementi
                         Select Case Generatore.SistemaGenerazione
                             Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Combustione
                                 ap.Text = "Combustione"
-                            Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.pdcalore
+                            Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
                                 ap.Text = "Pompa di calore"
                             Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.Cogeneratore
                                 ap.Text = "Cogeneratore"
