@@ -185,7 +185,7 @@ Public Class clDati
                                 .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.soffitto
                                 opaca = True
                             Case "porta"
-                                .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.porta
+                                .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                             Case "elemento trasparente"
                                 .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.trasparente
                             Case "cassonetto"
@@ -195,7 +195,7 @@ Public Class clDati
                         ' Only doors become E_TIPO_STRUTTURA.porta. Every other kind,
                         ' including transparent elements, boxes and unmatched tipo values, is
                         ' marked opaca.
-                        If .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.porta Then ' maggio 2020
+                        If .TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PORTE Then ' maggio 2020
                             .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.porta
                         Else
                             .Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA

@@ -362,11 +362,8 @@ Public Class clProprietaProgetto
         Contro_Terra = 9
         Copertura = E_COPERTURA
         Divisorio_Verticale = 10
-        MURO = 11
         PARETE = E_PARETE
-        PAVIMENTIO = 12
         Pavimento = E_PAVIMENTO
-        Porta = 13
         SOFFITTO = E_SOFFITTO
         Solaio_Copertura = 14
         ' named by 021's renovation-share check (clCongruitàIntervento)
@@ -392,11 +389,8 @@ Public Class clProprietaProgetto
         Contro_Terra = 8
         Copertura = E_COPERTURA
         Divisorio_Verticale = 9
-        MURO = 10
         PARETE = E_PARETE
-        PAVIMENTIO = 11
         Pavimento = E_PAVIMENTO
-        Porta = 12
         SOFFITTO = E_SOFFITTO
         Solaio_Copertura = 13
         ' named by part 014 (SOSTENIBILITA): the kinds of its archive walls and floors

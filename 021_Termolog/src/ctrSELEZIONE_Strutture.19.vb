@@ -106,7 +106,7 @@ Partial Class ctrSELEZIONE_Strutture
                             TitoloUnita = "Pareti"
                         Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PAVIMENTO
                             TitoloUnita = "Pavimenti"
-                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PORTA
+                        Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                             TitoloUnita = "Porte"
                         Case Archivi.clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
                             TitoloUnita = "Soffitti"
@@ -132,7 +132,7 @@ Partial Class ctrSELEZIONE_Strutture
                             TitoloUnita = "Pareti"
                         Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO
                             TitoloUnita = "Pavimenti"
-                        Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                        Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                             TitoloUnita = "Porte"
                         Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                             TitoloUnita = "Soffitti"

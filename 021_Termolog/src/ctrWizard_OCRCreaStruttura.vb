@@ -60,7 +60,7 @@ Public Class ctrWizard_OCRCreaStruttura
                 Case 2
                     Return Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA
                 Case 3
-                    Return Archivi.clProprietaProgetto.E_TIPO_OPACA.PORTA
+                    Return Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                 Case 4
                     Return Archivi.clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
                 Case Else

@@ -379,7 +379,7 @@ Partial Public Class frmInserisciStrutturaIG
         Dim icc As Integer, schedaS As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
         For icc = 1 To TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_numStrutture
             schedaS = TERMOLOG.Archivi.ClGlobal.prog.IstanzaProprieta.gb_Strutture(icc)
-            If schedaS.id = idPorta And schedaS.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta Then
+            If schedaS.id = idPorta And schedaS.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE Then
                 chk = True
                 Exit For
             End If

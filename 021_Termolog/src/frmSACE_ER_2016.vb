@@ -567,7 +567,7 @@ Public Class frmSACE_ER_2016
                             End If
 
 
-                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.MURO
+                        Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                             gridStrutture.RowCount += 1
                             Dim j As Integer = gridStrutture.RowCount
                             gridStrutture.Item(j, 1).Tag = 2

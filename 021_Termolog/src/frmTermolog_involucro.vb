@@ -454,7 +454,7 @@ Partial Public Class frmTermolog
                             End If
                         ' Opaque doors get no button at all, and Continue For also skips the click
                         ' handler.
-                        Case E_TIPO_OPACA.Porta
+                        Case E_TIPO_OPACA.E_PORTE
                             Continue For
 
                         Case E_TIPO_OPACA.Verso_altra_zona

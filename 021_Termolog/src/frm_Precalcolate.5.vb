@@ -104,7 +104,7 @@ Partial Class frm_Precalcolate
             Case "porta"
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0
-                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA, False, False)
+                ClGlobal.RiempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, clProprietaProgetto.E_TIPO_OPACA.E_PARETE, clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE, False, False)
             Case "cassonetto"
                 cmbDisposizione.Visible = False
                 If cmbDisposizione.Items.Count > 0 Then cmbDisposizione.SelectedIndex = 0

@@ -150,7 +150,7 @@ Partial Public Class frm_Progetta
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1
                 PanelArea.Visible = True
-                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.porta)
+                riempiComboConVerso(cmbDisperdeVerso, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, clProprietaProgetto.E_TIPO_OPACA.E_PORTE)
             Case "Cassonetto"
                 cmbDisposizione.SelectedIndex = 1
                 cmbColore.SelectedIndex = -1

@@ -374,7 +374,7 @@ Partial Public Class frm_Progetta
                 End If
 
             Case "Porta"
-                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Porta, , False, False)
+                ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.E_PORTE, , False, False)
             Case "Cassonetto"
                 ClGlobal.RiempiComboConVerso(Me.cmbDisperdeVerso, E_TIPO_STRUTTURA.STRUTTURA_OPACA, E_TIPO_OPACA.Cassonetto, , False, False)
 

@@ -226,9 +226,6 @@ Namespace Elementi
 			PORTA = 3
 			CASSONETTO = 4
 			SOFFITTO = 5
-			' named by part 016 (IG)
-			MURO = 6
-			ST_SOFFITTO = 7
 		End Enum
 		'''<summary>Tipo di struttura</summary>
 		Public Property Tipo As E_TIPO_PRECALCOLATA

@@ -157,7 +157,7 @@ Public Class ctrSelettoreStrutture
                                         TipoStr = 10
                                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.CASSONETTO
                                         TipoStr = 9
-                                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PORTA
+                                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                                         TipoStr = 7
                                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA
                                         TipoStr = 6
@@ -187,7 +187,7 @@ Public Class ctrSelettoreStrutture
                                         TipoStr = 10
                                     Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.CASSONETTO
                                         TipoStr = 9
-                                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                                         TipoStr = 7
                                     Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
                                         TipoStr = 6
@@ -269,7 +269,7 @@ Public Class ctrSelettoreStrutture
                         ColumnHeader1.Text = "SOFFITTO"
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.CASSONETTO
                         ColumnHeader1.Text = "CASSONETTO"
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.PORTA
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         ColumnHeader1.Text = "PORTA"
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.COPERTURA
                         ColumnHeader1.Text = "COPERTURA"

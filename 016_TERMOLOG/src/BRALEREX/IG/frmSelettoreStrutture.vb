@@ -162,14 +162,14 @@ Public Class frmSelettoreStrutture
                         Me.ctrSelCop.BringToFront()
                         Me.Text = "Disegna una COPERTURA"
 
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         If Me.ctrSelPor Is Nothing Then
                             Me.ctrSelPor = New ctrSelettoreStrutture
                             Me.ctrSelPor.Dock = DockStyle.Fill
                             Me.PanelMain.Controls.Add(Me.ctrSelPor)
                             Me.ctrSelPor.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
-                            Me.ctrSelPor.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
-                            Me.ctrSelPor.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Porta
+                            Me.ctrSelPor.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
+                            Me.ctrSelPor.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                             Me.ctrSelPor.Preferite = Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Por
                             Me.ctrSelPor.Migliorate = Strumenti.Programma.opzioniGenerali.IG.Selettore_Migliorate_Por
                             Me.ctrSelPor.New_Load()
@@ -241,9 +241,9 @@ Public Class frmSelettoreStrutture
                         tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Copertura
                         tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Copertura
                     Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Copertura
-                        tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
-                        tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Porta
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
+                        tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
+                        tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         ' Lucernari was already cleared above, so from PORTA this lands on
                         ' SERRAMENTO. tipoOpaca stays Porta, but New_Load does not read it for
                         ' Superficiale.
@@ -266,8 +266,8 @@ Public Class frmSelettoreStrutture
                 Else
                     Lucernari = False
                     tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
-                    tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
-                    tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Porta
+                    tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
+                    tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                 End If
 
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
@@ -287,7 +287,7 @@ Public Class frmSelettoreStrutture
                         tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Divisorio_Verticale
                         tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Divisorio_Verticale
                         Lucernari = False
-                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.Porta
+                    Case Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Copertura
                         tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Copertura
                         Lucernari = False

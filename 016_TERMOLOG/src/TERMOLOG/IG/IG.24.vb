@@ -121,7 +121,7 @@ Namespace TERMOLOG.IG
 					nuovoS.RetrieveFromId(fDB, CInt(dPavimento.id), cs)
 
 					nuovoS.Id = 0
-					nuovoS.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.ST_SOFFITTO
+					nuovoS.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
 
 					nuovoS.GUID = Guid.NewGuid.ToString()
 					' For example, code "PAV12" becomes "SOF12", and code "X1" becomes "X1_SOF".

@@ -366,7 +366,7 @@ Partial Public Class IG
                                         muroDB.DisperdeVerso = "Locale interno alla zona"
                                     End If
                                     muroDB.Uunica = True
-                                    muroDB.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.MURO
+                                    muroDB.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                                     ' The SPESSORE parameter is multiplied by 10, so 30 in the
                                     ' label is stored as 300.
                                     muroDB.Spessore = 10 * CDbl(DXF_Importa_GetParametro(testoMurodaCAD(numriga), IG.E_TIPO_PARAMETRO_DXF.SPESSORE))

@@ -289,16 +289,16 @@ Partial Public Class IG
 
             Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case ss.TipoOpaca
-                    Case clProprietaProgetto.E_TIPO_OPACA.MURO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.MURO)
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PAVIMENTIO)
 
                     Case clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.SOFFITTO)
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PORTA
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PORTA)
 
                     Case clProprietaProgetto.E_TIPO_OPACA.COPERTURA
@@ -308,16 +308,16 @@ Partial Public Class IG
 
             Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case ss.TipoPrecalcolata
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.MURO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.MURO)
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PAVIMENTIO)
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.SOFFITTO)
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PORTA)
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
@@ -366,16 +366,16 @@ Partial Public Class IG
             Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 txtElemento.Name = String.Format(txtElemento.Name, "KS", "", "")
                 Select Case ss.TipoOpaca
-                    Case clProprietaProgetto.E_TIPO_OPACA.MURO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                         txtElemento.Tag = E_MODO.E_INSERT_MURO
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                         txtElemento.Tag = E_MODO.E_INSERT_PAVIMENTIO
 
                     Case clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
                         txtElemento.Tag = E_MODO.E_INSERT_SOFFITTO
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PORTA
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         txtElemento.Tag = E_MODO.E_INSERT_PORTA
 
                     Case clProprietaProgetto.E_TIPO_OPACA.COPERTURA
@@ -388,16 +388,16 @@ Partial Public Class IG
                 txtElemento.Name = String.Format(txtElemento.Name, "KZ", "", "")
 
                 Select Case ss.TipoPrecalcolata
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.MURO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                         txtElemento.Tag = E_MODO.E_INSERT_MURO
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
                         txtElemento.Tag = E_MODO.E_INSERT_PAVIMENTIO
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                         txtElemento.Tag = E_MODO.E_INSERT_SOFFITTO
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                         txtElemento.Tag = E_MODO.E_INSERT_PORTA
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
