@@ -38,7 +38,6 @@ Namespace Elementi
             SPALLASP1 = 4096
             elemPONTI = 8192
             ' named by part 016 (IG)
-            ST_SOFFITTO = 16384
             UNI6946r2008_solaio = 32768
             uParetePrima = 65536
             uParetePrimaScala = 131072

@@ -335,38 +335,39 @@ Namespace CENED20
         Default Public ReadOnly Property AlbedoCENED(ByVal mese As Int32) As Integer
             Get
                 Dim tipoaldo As Integer
+                ' Albedo(mese) holds the month codes 0..15 (January..December, winter, summer, annual, every day), as in Ombra.AlbedoCENED
                 Select Case Albedo(mese)
-                    Case E_ALBEDO.gennaio
+                    Case 0
                         tipoaldo = 2
-                    Case E_ALBEDO.febbraio
+                    Case 1
                         tipoaldo = 3
-                    Case E_ALBEDO.marzo
+                    Case 2
                         tipoaldo = 4
-                    Case E_ALBEDO.aprile
+                    Case 3
                         tipoaldo = 5
-                    Case E_ALBEDO.maggio
+                    Case 4
                         tipoaldo = 6
-                    Case E_ALBEDO.giugno
+                    Case 5
                         tipoaldo = 7
-                    Case E_ALBEDO.luglio
+                    Case 6
                         tipoaldo = 8
-                    Case E_ALBEDO.agosto
+                    Case 7
                         tipoaldo = 9
-                    Case E_ALBEDO.settembre
+                    Case 8
                         tipoaldo = 10
-                    Case E_ALBEDO.ottobre
+                    Case 9
                         tipoaldo = 11
-                    Case E_ALBEDO.novembre
+                    Case 10
                         tipoaldo = 12
-                    Case E_ALBEDO.dicembre
+                    Case 11
                         tipoaldo = 13
-                    Case E_ALBEDO.invernale
+                    Case 12
                         tipoaldo = 14
-                    Case E_ALBEDO.estivo
+                    Case 13
                         tipoaldo = 15
-                    Case E_ALBEDO.annuale
+                    Case 14
                         tipoaldo = 16
-                    Case E_ALBEDO.tuttigiorni
+                    Case 15
                         tipoaldo = 1
                     Case Else
                         tipoaldo = 0

@@ -215,7 +215,7 @@ Namespace TERMOLOG.IG
 					nuovoS.RetrieveFromId(fDB, CInt(dPavimento.id), True, cs)
 
 					nuovoS.Id = 0
-					nuovoS.SetTipo(Opaca.E_TIPO.ST_SOFFITTO)
+					nuovoS.SetTipo(Opaca.E_TIPO.SOFFITTO)
 
 					nuovoS.GUID = Guid.NewGuid.ToString()
 
