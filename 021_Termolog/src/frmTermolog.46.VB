@@ -248,7 +248,7 @@ Partial Public Class frmTermolog
 
                     Case 4
                         .Nome = "Porta generica"
-                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                        .TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                         .altezza = 2.1
                         .base = 0.8
                     Case 5
