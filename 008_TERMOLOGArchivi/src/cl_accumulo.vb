@@ -424,8 +424,6 @@ Public Class cl_Accumulo
 		SolareTermico = 2
 		Centrale = 3
 		Compensatore = 4
-		' named by part 016 (IG)
-		Accumulo_di_sistema_solare_termico = 5
 		' named by part 024 (PDC)
 		REALE = 6
 		' named by 021's UNI/TS 11300 calculation

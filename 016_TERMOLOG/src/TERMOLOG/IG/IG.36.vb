@@ -109,7 +109,7 @@ Partial Public Class IG
                     If solareTermico.boolHoAccumulo Then
                         accumulo = ClGlobal.edificio.Accumuli.Find(solareTermico.GUID_ACCUMULO)
                         If accumulo IsNot Nothing Then
-                            If accumulo.Tipo = cl_Accumulo.E_TIPO.Accumulo_di_sistema_solare_termico Then
+                            If accumulo.Tipo = cl_Accumulo.E_TIPO.SolareTermico Then
                                 'RIMOZIONE ACCUMULO DI SISTEMA
                                 ClGlobal.edificio.Accumuli.Remove(accumulo)
                             ElseIf accumulo.boolUtilizzatoDaSistemaSolareTermico_2013 Then
