@@ -33,11 +33,11 @@ Partial Public Class clStampaAsseverazione
         Dim z As New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp)
         z.RetrieveFromDB(cn, clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, , True)
 
-        Dim Cert_dati_out As Archivi.Risultati.Stampa.clCertificazionePerStampa
+        Dim Cert_dati_out As Archivi.clCertificazione_OUTPUT
         Dim input As ClGlobal.E_COSA_CALCOLO
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(input)
         Dim GUID_CertToLoad As Object = p_ed.GUID
-        Cert_dati_out = New Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, GUID_CertToLoad, False, False, False, False, "", input)
+        Cert_dati_out = New Archivi.clCertificazione_OUTPUT("", foldertemp, GUID_CertToLoad, False, False, False, False, "", input)
 
         Dim NomeFileWord As String = Path.Combine(foldertemp, StampaGenerica.NomeDOC_AsseverazionePortale_ENEA)
         Dim pathFileModello As String = Path.Combine(Strumenti.Programma.Folder_Templates(), StampaGenerica.NomeDOC_AsseverazionePortale_ENEA)
@@ -174,7 +174,7 @@ Partial Public Class clStampaAsseverazione
 
         ' gb_Strutture is read with indexes starting at 1, up to gb_numStrutture.
         For k As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numStrutture
-            Dim p_strt_proprieta As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.gb_Strutture.Item(k)
+            Dim p_strt_proprieta As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = ClGlobal.prog.IstanzaProprieta.gb_Strutture(k)
 
             If (p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA OrElse p_strt_proprieta.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA) Then
                 Dim strt As New Archivi.Elementi.Opaca

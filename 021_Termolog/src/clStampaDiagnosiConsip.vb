@@ -77,7 +77,7 @@ Public Class clStampaDiagnosiConsip
         'Accodo tutto
         For Each nomefile As String In listaPath
             If IO.File.Exists(nomefile) Then
-                GestoreSyncfusion.AccodaFile(DocDiag, nomefile, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(DocDiag, nomefile, False)
                 ' Each part is deleted once appended, so the fixed temporary names are free for
                 ' the next run.
                 IO.File.Delete(nomefile)
@@ -87,7 +87,7 @@ Public Class clStampaDiagnosiConsip
         'Salvo
         If Not IsNothing(DocDiag) Then
             'Applico lo stile standard
-            GestoreSyncfusion.ApplicaStile(DocDiag)
+            TERMOLOG.Strumenti.GestoreSyncfusion.ApplicaStile(DocDiag)
             'Salvo il documento
             DocDiag.Save(NomeFileStampato)
             'Chiudo il documento
@@ -892,7 +892,7 @@ Public Class clStampaDiagnosiConsip
         ZoneArchivio = New Archivi.Edificio.clCollezione_ZoneRiscaldate(p_prog, foldertemp, False)
         ' Only heating zones are loaded, so Find in Risultati_TableZR can only resolve zones of
         ' that kind.
-        ZoneArchivio.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_RISCALDAMENTO, p_ed, String.Empty, False, False, False)
+        ZoneArchivio.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_RISCALDAMENTO, p_ed, String.Empty, False, False, False)
 
 
         '------------------------------------------------

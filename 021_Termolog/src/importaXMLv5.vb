@@ -117,9 +117,9 @@ Partial Public Class importaXMLv5
                         anagraficaInserire.citta_abitazione = "Milano"
                         anagraficaInserire.citta_studio = "Milano"
                         anagraficaInserire.Comune_Abitazione = New Archivi.Elementi.ComuneSlim
-                        anagraficaInserire.Comune_Abitazione.RetrieveFromDb(anagraficaInserire.citta_abitazione, TERMOLOG.Strumenti.Programma.Nome_db, Nothing)
+                        anagraficaInserire.Comune_Abitazione.RetrieveFromDbSqlCE(anagraficaInserire.citta_abitazione, TERMOLOG.Strumenti.Programma.Nome_db)
                         anagraficaInserire.Comune_Studio = New Archivi.Elementi.ComuneSlim
-                        anagraficaInserire.Comune_Studio.RetrieveFromDb(anagraficaInserire.citta_studio, TERMOLOG.Strumenti.Programma.Nome_db, Nothing)
+                        anagraficaInserire.Comune_Studio.RetrieveFromDbSqlCE(anagraficaInserire.citta_studio, TERMOLOG.Strumenti.Programma.Nome_db)
                         anagraficaInserire.GUID = System.Guid.NewGuid.ToString
                         anagraficaInserire.Codice = "Anag_" + anagraficaInserire.GUID
                         anagraficaInserire.Percorso = "Persona"
@@ -1294,9 +1294,9 @@ Partial Public Class importaXMLv5
 
                     clSolareSoletermico.SupAss = centrale.solareTermico.superficieCollettori
                     clSolareSoletermico.numPannelli = 1
-                    clSolareSoletermico.Pannelli = New List(Of Solare.clSolare.SingoloPannello)
+                    clSolareSoletermico.Pannelli = New List(Of Archivi.Solare.clSolare.SingoloPannello)
 
-                    clSolareSoletermico.Pannelli.Add(New Solare.clSolare.SingoloPannello())
+                    clSolareSoletermico.Pannelli.Add(New Archivi.Solare.clSolare.SingoloPannello())
 
                     clSolareSoletermico.Pannelli(0).Area = clSolareSoletermico.SupAss
 
@@ -1377,12 +1377,12 @@ Partial Public Class importaXMLv5
                     ' The solar service comes from the centrale: heating only, DHW only, or both
                     ' otherwise. It does not use the solar flags that set the storage service.
                     If centraleTermica.Serve_SoloH Then
-                        clSolareSoletermico.cmbACS_Riscaldamento = Solare.clSolare.E_SERVIZIO.Riscaldamento
+                        clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.H
                     Else
                         If centraleTermica.Serve_SoloW Then
-                            clSolareSoletermico.cmbACS_Riscaldamento = Solare.clSolare.E_SERVIZIO.ACS
+                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.W
                         Else
-                            clSolareSoletermico.cmbACS_Riscaldamento = Solare.clSolare.E_SERVIZIO.entrambi
+                            clSolareSoletermico.cmbACS_Riscaldamento = Archivi.Solare.clSolare.E_SERVIZIO.HW
                         End If
 
                     End If
@@ -1454,7 +1454,7 @@ Partial Public Class importaXMLv5
 
                     Dim nomefileFOTOVOLT As String = TERMOLOG.Archivi.Solare.NomiFile.nomeFileSlrY_2012(folderTemp, solareFOTOVOLTAICOtemp.GUID, "STATODIFATTO")
 
-                    Dim clFotovoltaicoTemp As New Solare.clSolarePhv(nomefileFOTOVOLT, nomefiledb, folderTemp, True, False)
+                    Dim clFotovoltaicoTemp As New Archivi.Solare.clSolarePhv(nomefileFOTOVOLT, nomefiledb, folderTemp, True, False)
                     clFotovoltaicoTemp.boolCalcolaAreaMinimaNecessaria = False
 
                     clFotovoltaicoTemp.Comune = prog.comune
@@ -1725,7 +1725,7 @@ Partial Public Class importaXMLv5
                         If centrale_local.Serve_H = True Then
                             ' The last argument is False only for the zone's first H branch. The
                             ' counter tracks H branches across both centrali and UTA.
-                            zonaTermica.InizializzaRamificazioni_H(centrale_local.get_Tipologia_SI_H(Edificio), centrale_local.GUID_SI_H, Not lunghezzaRAMIFICAZIONI_H = 0)
+                            zonaTermica.InizializzaRamificazioni_H(centrale_local.Tipologia_SI_H(Edificio), centrale_local.GUID_SI_H, Not lunghezzaRAMIFICAZIONI_H = 0)
                             lunghezzaRAMIFICAZIONI_H += 1
 
                             ' boolAttiva is True only when this centrale's zone list holds the
@@ -1809,7 +1809,7 @@ Partial Public Class importaXMLv5
                         End If
 
                         If centrale_local.Serve_W = True Then
-                            zonaTermica.InizializzaRamificazioni_W(centrale_local.get_Tipologia_SI_W(Edificio), centrale_local.GUID_SI_W, Not lunghezzaRAMIFICAZIONI_W = 0)
+                            zonaTermica.InizializzaRamificazioni_W(centrale_local.Tipologia_SI_W(Edificio), centrale_local.GUID_SI_W, Not lunghezzaRAMIFICAZIONI_W = 0)
                             lunghezzaRAMIFICAZIONI_W += 1
 
                             If isTL90_Export_XML = True Then
@@ -1829,7 +1829,7 @@ Partial Public Class importaXMLv5
 
                         If centrale_local.Serve_C = True Then
 
-                            zonaTermica.InizializzaRamificazioni_C(centrale_local.get_Tipologia_SI_C(Edificio), centrale_local.GUID_SI_C, Not lunghezzaRAMIFICAZIONI_C = 0)
+                            zonaTermica.InizializzaRamificazioni_C(centrale_local.Tipologia_SI_C(Edificio), centrale_local.GUID_SI_C, Not lunghezzaRAMIFICAZIONI_C = 0)
                             lunghezzaRAMIFICAZIONI_C += 1
 
                             If isTL90_Export_XML = True Then
