@@ -362,11 +362,8 @@ Public Class clProprietaProgetto
         Contro_Terra = 9
         Copertura = E_COPERTURA
         Divisorio_Verticale = 10
-        MURO = 11
         PARETE = E_PARETE
-        PAVIMENTIO = 12
         Pavimento = E_PAVIMENTO
-        Porta = 13
         SOFFITTO = E_SOFFITTO
         Solaio_Copertura = 14
         ' named by 021's renovation-share check (clCongruitàIntervento)
@@ -392,11 +389,8 @@ Public Class clProprietaProgetto
         Contro_Terra = 8
         Copertura = E_COPERTURA
         Divisorio_Verticale = 9
-        MURO = 10
         PARETE = E_PARETE
-        PAVIMENTIO = 11
         Pavimento = E_PAVIMENTO
-        Porta = 12
         SOFFITTO = E_SOFFITTO
         Solaio_Copertura = 13
         ' named by part 014 (SOSTENIBILITA): the kinds of its archive walls and floors
@@ -432,7 +426,6 @@ Public Class clProprietaProgetto
         LINEARE = 14
         PONTEINTERNO = 15
         DISP_AGG_NUM3_14683_2017 = 16
-        STRUTTURA_VS_TERRENO = 17
         DISPERSIONI_TERMICHE_AMBIENTI_NON_RISCALDATI = 18
         TRANSMISSION_HEAT_TRANSFER_COEFFICIENT_RESISTANCE = 19
         ZONA_RISCALDATA = 20
@@ -448,7 +441,6 @@ Public Class clProprietaProgetto
         Divisorio_Verticale = 29
         FINESTRATO = 30
         INTERPIANO = 31
-        OPACA = 32
         P_CONT_TERR = 33
         PARETE = 34
         PARETE_ESTERNA = 35
@@ -457,10 +449,7 @@ Public Class clProprietaProgetto
         PAV_CONT_FINESTRA = 38
         PAV_CONT_LOC_NON_RISC_IN_SEMINT = 39
         PAVIMENTO = 40
-        PONTE_TERMICO = 41
         PORTA = 42
-        PRECALCOLATA = 43
-        SERRAMENTO = 44
         SERRAMENTO_VERTICALE = 45
         SOFFITTO = 46
         Superficiale = 47
@@ -470,7 +459,6 @@ Public Class clProprietaProgetto
         ' named by the gbXML importer (016)
         PAV_STRUT = 51
         PORT = 52
-        FIN = 53
         ' named by 021's UNI/TS 11300 calculation
         STRUTTURA_TRASPARENTE_O_OPACA = 54
         L_Disperdente = 55
@@ -482,7 +470,6 @@ Public Class clProprietaProgetto
         ' named by 021's renovation-share check (clCongruitàIntervento)
         MURATURA_VERTICALI = 59
         FINESTRA_VERTICALI = 60
-        OPACA_PRECALCOLATA = 61
         ' named by 021's unheated-zone panel (ctrConfrontaZNR)
         TRANSSOLARE = 62
         SERRAMENTO_DEFAULT = 63
