@@ -229,7 +229,7 @@ Partial Public Class Relazione
                         Dim row As Integer = 1
                         ' Each entry other than "-" must contain a "|" separating its two cells.
                         ' "-" entries are skipped.
-                        Dim ListaTestiCorretti() As String = GestoreTxtControl.StringForTabelle(testi10.Testo_DIS)
+                        Dim ListaTestiCorretti() As String = TERMOLOG.Strumenti.GestoreTxtControl.StringForTabelle(testi10.Testo_DIS)
 
                         ' col is passed where the other tables pass the row index. It starts at 2
                         ' and advances only on written entries, so skipped entries leave no empty
@@ -687,11 +687,11 @@ Partial Public Class Relazione
                             ' take the negation of their distribution's boolTabellareIdronico.
                             Select Case CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).Tipologia
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
-                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).DistribuzioneAeraulica, cl_Distribuzione_SI).boolTabellareIdronico
+                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico_H).DistribuzioneAeraulica, cl_Distribuzione_SI).boolTabellareIdronico
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                     boolTabellare = False
                                 Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
-                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico).DistribuzioneIdronica, cl_Distribuzione_SI).boolTabellareIdronico
+                                    boolTabellare = Not CType(CType(Edificio.SistemiImpiantistici_H.Find(GUID_SI_Emi), cl_SistemaImpiantistico_H).DistribuzioneIdronica, cl_Distribuzione_SI).boolTabellareIdronico
                             End Select
                             ' Fi_des is replaced by "-" only for method MC006 with boolTabellare
                             ' set.
