@@ -79,6 +79,7 @@ Namespace Elementi
             With ape.prestazioneImpianti
                 .epglnren = CDec(Math.Round(risultati_2013.Ep_gl_nren, 2))
                 .epglren = CDec(Math.Round(risultati_2013.Ep_gl_ren, 2))
+                .emissioniCO2 = CDec(Math.Round(risultati_2013.CO2_gl, 2))
                 .energiaElettricaRete = ConsumoVettore(clCombustibile.E_CATEGORIA.Energia_elettrica, veneto)
                 .gasNaturale = ConsumoVettore(clCombustibile.E_CATEGORIA.Gas_naturale, veneto)
                 .gpl = ConsumoVettore(clCombustibile.E_CATEGORIA.GPL, veneto)
