@@ -54,7 +54,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
                                 ' Bridges are looked up in the whole collection, so the works-only
                                 ' filter applies to this element but not to its bridges.
-                                For Each Ponte In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Ponte In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(0) += Ponte.OutINV.H_Risc(0)
                                 Next
                             End If
@@ -68,7 +68,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
-                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(1) += Dispersione_Collegata.OutINV.H_Risc(0)
                                 Next
                             End If
@@ -82,7 +82,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
-                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(2) += Dispersione_Collegata.OutINV.H_Risc(0)
                                 Next
                             End If
@@ -98,7 +98,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
-                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(2) += Dispersione_Collegata.OutINV.H_Risc(0)
                                 Next
                             End If
@@ -112,7 +112,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
-                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(3) += Dispersione_Collegata.OutINV.H_Risc(0)
                                 Next
                             End If
@@ -126,7 +126,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                             End If
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
-                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(4) += Dispersione_Collegata.OutINV.H_Risc(0)
                                 Next
                             End If
@@ -149,7 +149,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
 
 
                             If Not String.IsNullOrEmpty(.GUIDStrutturaAssociata) Then
-                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUID)
+                                For Each Dispersione_Collegata In dispersioni.Where(Function(n) n.GUIDStrutturaAssociata = .GUIDDispersione)
                                     datiOverview("Ponti termici associati")(6) += Dispersione_Collegata.OutINV.H_Risc(0)
                                 Next
                             End If

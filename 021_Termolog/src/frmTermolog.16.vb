@@ -202,7 +202,7 @@ Partial Public Class frmTermolog
                         Else
                             ' If a previous result file exists, the user is asked before
                             ' recalculating. With no file, the calculation runs without asking.
-                            If System.IO.File.Exists(Me(False)) Then
+                            If System.IO.File.Exists(fileRisultati_GrigliaCalcolo_XML(False)) Then
                                 If MsgBox(My.Resources.Vuoi_calcolare_l_edificio, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                                     Call CtrHOME_Risultati_CalcoloTutto(False, False)
                                 Else
@@ -222,7 +222,7 @@ Partial Public Class frmTermolog
                 Else
                     ' With auto-calculation off, nothing is computed. Only the saved grids are
                     ' reloaded, each only if its file exists.
-                    If System.IO.File.Exists(Me(False)) Then Me.GridCalcolo_Carica_Ultimo_Calcolo_Effettuato(Me.CtrHOME_Risultati1.GrigliaIndiciERendimenti, False)
+                    If System.IO.File.Exists(fileRisultati_GrigliaCalcolo_XML(False)) Then Me.GridCalcolo_Carica_Ultimo_Calcolo_Effettuato(Me.CtrHOME_Risultati1.GrigliaIndiciERendimenti, False)
                     If System.IO.File.Exists(fileRisultati_Griglia90_XML) Then Grid90_Carica_Ultimo_Calcolo_Effettuato()
                     If progettoCorrente.isDiagnosiCONSIP Then
                         CtrHOME_Risultati1.Consip_Carica_Ultimo_Calcolo_Effettuato()
@@ -239,7 +239,7 @@ Partial Public Class frmTermolog
 
                 If Abilitazione.AbilitatoSuperBonus(True) Then
                     If Me.btnStatusStrip_CalcoloAutomatico.Checked Then
-                        If System.IO.File.Exists(Me(False)) Then
+                        If System.IO.File.Exists(fileRisultati_GrigliaCalcolo_XML(False)) Then
                             If MsgBox(My.Resources.Vuoi_calcolare_l_edificio, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                                 SuperBonus_CalcolaSF()
                             End If
@@ -440,7 +440,7 @@ Partial Public Class frmTermolog
 
         If progettoCorrente.SuperBonusCertificatore Then
             ' The second argument is True for certifier and regional projects and False otherwise.
-            ' The regional branch also checks Me(True), where the calculation tab uses Me(False).
+            ' The regional branch also checks the regional result file, where the calculation tab uses the ordinary one.
             GridCalcolo_Carica_Ultimo_Calcolo_Effettuato(ctrDetrazioni.CtrIndiciCalcolo.GridCalcolo, True)
             ctrDetrazioni.CtrIndiciCalcolo.Aggiorna()
         Else
@@ -451,7 +451,7 @@ Partial Public Class frmTermolog
                     If Me.btnStatusStrip_CalcoloAutomatico.Checked Then
                         ' If a previous regional result exists, the user is asked first. Otherwise
                         ' the regional calculation runs straight away.
-                        If System.IO.File.Exists(Me(True)) Then
+                        If System.IO.File.Exists(fileRisultati_GrigliaCalcolo_XML(True)) Then
                             If MsgBox(My.Resources.Vuoi_calcolare_l_edificio, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                                 SuperBonus_CalcolaRegionale()
                             End If

@@ -864,7 +864,7 @@ Partial Public Class frmTermolog
         Next
 
         'salvo le UIslim!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!
-        Dim fileRisultati As String = get_fileRisultati_GrigliaCalcolo_JSON(False)
+        Dim fileRisultati As String = fileRisultati_GrigliaCalcolo_JSON(False)
         ' When no block was built, the list saved earlier in fileRisultati is shown instead. A
         ' non-empty list is then written back to that file below.
         If listaUI.Count = 0 Then listaUI.carica(fileRisultati)

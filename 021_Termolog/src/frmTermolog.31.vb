@@ -983,7 +983,7 @@ Partial Public Class frmTermolog
         Next 'list certificazioni calcolate
         ' If no certificate was processed in this call, the summaries come from the cached results
         ' file. This happens when every certificate was skipped by daNrCert or by the GUID filter.
-        m_NomeFile = get_fileRisultati_GrigliaCalcolo_JSON(False)
+        m_NomeFile = fileRisultati_GrigliaCalcolo_JSON(False)
         If xxx.Count = 0 Then
             xxx.carica(m_NomeFile)
         End If

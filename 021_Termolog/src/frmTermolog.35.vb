@@ -328,7 +328,7 @@ Partial Public Class frmTermolog
     ''' </summary>
     Private Sub ricaricaRis(GUIDUI As String)
 
-        Dim percorso As String = get_fileRisultati_GrigliaCalcolo_JSON(False)
+        Dim percorso As String = fileRisultati_GrigliaCalcolo_JSON(False)
         If System.IO.File.Exists(percorso) Then
 
             ' Layout is suspended so the views added below are arranged once, at ResumeLayout.

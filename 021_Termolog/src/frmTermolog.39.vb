@@ -152,7 +152,7 @@ Partial Public Class frmTermolog
             Tooltip.Tooltip_CreaSuper(SuperTooltip1, newTabRelazione, newTabRelazione.Text, String.Format(My.Resources.TabRelazione_tooltip, progettoCorrente.istanzaComune.Nome, Archivi.clDati.DECRETO_Da_Enum_a_String(progettoCorrente.Decreto, True)), My.Resources.comune_24, My.Resources.TabRelazione_footer, Nothing)
 
             If Termolog.Strumenti.Programma.AbilitaAvvioSilente() Then
-                If ctrHOME_datiGenerali1(True) Then
+                If ctrHOME_datiGenerali1.Registra(True) Then
                     ' RunWorkerAsync throws if the worker is already running, hence the IsBusy
                     ' check. A request made while it is busy is simply dropped.
                     If Not BackgroundWorker3.IsBusy Then

@@ -343,7 +343,7 @@ Partial Public Class frmTermolog
     Me.CtrDispersioni1.InitTabella(progettoCorrente, FolderTemp)
     Call Me.CtrDispersioni1.Ig1.IO_PulisciEFormatta()
 
-    Me.CtrDispersioni1.MeccanismoPrimaVolta() 'REGOLO LE DIMENSIONI DEL TAB CON L'IG E LE DISPERSIONI
+    Me.CtrDispersioni1.MeccanismoPrimaVolta(True) 'REGOLO LE DIMENSIONI DEL TAB CON L'IG E LE DISPERSIONI
 
     Me.btnInvolucro_tabella.RaiseClick(eEventSource.Code)
 

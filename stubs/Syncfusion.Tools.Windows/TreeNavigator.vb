@@ -33,12 +33,16 @@ Namespace Syncfusion.Windows.Forms.Tools
                 If _selected IsNot Nothing Then _selected.BackColor = ItemBackColor
                 _selected = value
                 If _selected IsNot Nothing Then _selected.BackColor = System.Drawing.SystemColors.Highlight
+                RaiseEvent SelectionChanged(Me, New SelectionStateChangedEventArgs())
             End Set
         End Property
 
         Private Sub Item_Click(sender As Object, e As EventArgs)
             SelectedItem = DirectCast(sender, TreeMenuItem)
         End Sub
+
+        ' raised when another item becomes the selected one
+        Public Event SelectionChanged(sender As TreeNavigator, e As SelectionStateChangedEventArgs)
 
         Public Class ItemCollection
             Inherits System.Collections.ObjectModel.Collection(Of TreeMenuItem)
