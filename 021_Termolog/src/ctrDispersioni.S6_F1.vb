@@ -5,6 +5,9 @@ Imports TERMOLOG.Archivi
 
 Partial Public Class ctrDispersioni
 
+    ''' <summary>Set by the main window when it makes the table (only the favourite structures listed); nothing reads it yet.</summary>
+    Public Property MostraSoloPreferite As Boolean
+
     ''' <summary>
     ''' The toolbar's row commands work only on a row of the table (the current cell on one of its rows).
     ''' </summary>

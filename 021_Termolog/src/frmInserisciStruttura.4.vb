@@ -24,7 +24,7 @@ Partial Public Class frmInserisciStruttura
     Private orientamentoBloccato As Boolean = False
     Private bloccaOrientamento_Gamma_Automatico As Boolean = False
 
-    Private ListaStrutAssociate As New List(Of clElementoComboOpaca)
+    Friend ListaStrutAssociate As New List(Of clElementoComboOpaca)
 
     Private pGUIDBF As String = ""
 

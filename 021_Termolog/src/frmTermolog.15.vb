@@ -210,7 +210,7 @@ Partial Public Class frmTermolog
 
         ' In trial mode an empty project starts straight into creating the first zone.
         If IsProva() Then
-            If prog.gb_numZone = 0 Then
+            If prog.IstanzaProprieta.gb_numZone = 0 Then
                 btnZone_Nuova.RaiseClick()
             End If
         End If
@@ -298,7 +298,7 @@ Partial Public Class frmTermolog
         End If
 
         ' Guarantees at least one zone before the envelope page is built.
-        If (prog.gb_numZone = 0) Then CtrDispersioni1.CreaZona()
+        If (prog.IstanzaProprieta.gb_numZone = 0) Then CtrDispersioni1.CreaZona()
 
         SpegniPagine()
 
@@ -362,11 +362,11 @@ Partial Public Class frmTermolog
         Else
             If pEdificio.HaStrutture = False Then
                 VaInGraffica = False
-                If prog.gb_numZone > 0 Then
+                If prog.IstanzaProprieta.gb_numZone > 0 Then
                     ' Zones are read from index 1 to gb_numZone, so gb_Zone is used here as a
                     ' 1-based array.
-                    For ggg As Integer = 1 To prog.gb_numZone
-                        If prog.gb_Zone(ggg).GeometriaAutomatica Then
+                    For ggg As Integer = 1 To prog.IstanzaProprieta.gb_numZone
+                        If prog.IstanzaProprieta.gb_Zone(ggg).GeometriaAutomatica Then
                             VaInGraffica = True
                             Exit For
                         End If
@@ -485,7 +485,7 @@ Partial Public Class frmTermolog
 
         ' The plant wizard is skipped when there are no zones, or when the building has none of
         ' the heating, hot-water and cooling plants.
-        If prog.gb_numZone = 0 Then Exit Sub
+        If prog.IstanzaProprieta.gb_numZone = 0 Then Exit Sub
 
         If prog.EdificioNonDotatoDiImpianto_RISC_2013 AndAlso
             prog.EdificioNonDotatoDiImpianto_ACS_2013 AndAlso

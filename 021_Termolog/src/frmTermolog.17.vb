@@ -125,7 +125,7 @@ Partial Public Class frmTermolog
 
 
         RibbonControl1.SelectedRibbonTabItem = NewTABStampa '3.06
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
         RibbonControl1.Enabled = False
 
         If IsNothing(TERMOLOG.Archivi.ClGlobal.prog.Dizio_Uso_Opaca) OrElse TERMOLOG.Archivi.ClGlobal.prog.Dizio_Uso_Opaca.Count = 0 Then
@@ -271,7 +271,7 @@ Partial Public Class frmTermolog
 
         ctrHOME_Stampa1.New_Load(FolderTemp, False, progettoCorrente.isDinamico)
         ctrHOME_Stampa1.Dock = DockStyle.Fill
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
         RibbonBarStampa_StampeACE.Width = 800
         RibbonBarStampa_StampeACE.Update()
         RibbonBarStampa_StampeACE.RecalcLayout()
@@ -279,7 +279,7 @@ Partial Public Class frmTermolog
         ctrHOME_Stampa1.Location = New Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
         ctrHOME_Stampa1.BringToFront()
         ctrHOME_Stampa1.Visible = True
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
         RibbonBarStampa_SingoleStrutture.Update()
         SistemaSplitterDistance() 'come all'init
         RibbonControl1.Enabled = True
@@ -292,10 +292,10 @@ Partial Public Class frmTermolog
 
         ctrEdificio.ScomponiSubalterni()
 
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
 
         If ctrHOME_Stampa1 Is Nothing OrElse ctrHOME_Stampa1.TextControl1 Is Nothing Then
-            Diagnostics.Process.Start("https://www.vendor.example/faq.aspx?faq=1437")
+            System.Diagnostics.Process.Start("https://www.vendor.example/faq.aspx?faq=1437")
             MsgBox("Attenzione, per poter procedere è necessario installare un componente. Salva il lavoro corrente, chiudi TERMOLOG e segui le istruzioni di installazione", vbInformation, My.Resources.attendere)
         End If
     End Sub

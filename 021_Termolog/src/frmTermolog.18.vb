@@ -520,7 +520,7 @@ Partial Public Class frmTermolog
         ApplicationButton1.Tooltip = String.Empty
 
 
-        Tooltip_CreaSuper(SuperTooltip1, ApplicationButton1, ApplicationButton1.Text, "Clicca per visualizzare altri comandi", Nothing)
+        Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, ApplicationButton1, ApplicationButton1.Text, "Clicca per visualizzare altri comandi", Nothing)
 
         ' Adds the spacing panel to the recent-files panel before the buttons below are set.
         Me.panelExFileRecenti.Controls.Add(Strumenti.RibbonControl.getPanelRecentPadding)

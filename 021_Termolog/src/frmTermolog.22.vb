@@ -24,7 +24,7 @@ Partial Public Class frmTermolog
 
         init_Form_SistemaRibbonBar(RibbonBarStampa_Last)
 
-        Tooltip_CreaSuper(SuperTooltip1, NewTABStampa, NewTABStampa.Text, "In questa sezione generi e scarichi i diversi documenti disponibili per il tuo progetto", My.Resources.Resources.stampa_L10, "Stampa i documenti del progetto", Nothing)
+        Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, NewTABStampa, NewTABStampa.Text, "In questa sezione generi e scarichi i diversi documenti disponibili per il tuo progetto", My.Resources.Resources.stampa_L10, "Stampa i documenti del progetto", Nothing)
         'CARICAMENTO CONTROLLI INTERNI AL RIBBON
         InitButton(butStampa_RelazioneDiagnosiDin, butStampa_RelazioneDiagnosiDin.Text, My.Resources.Resources.stampa_L10, My.Resources.Stampa_la_diagnosi_dinamica, eImagePosition.Top)
         InitButton(btnStampa_3D, btnStampa_3D.Text, My.Resources.Resources._3D_24, My.Resources.Visualizza_edificio_in_3D, eImagePosition.Top)

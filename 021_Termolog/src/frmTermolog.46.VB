@@ -86,7 +86,7 @@ Partial Public Class frmTermolog
 
 
         If nuovo Then
-            Dim old_wizard As Wizard = progettoCorrente.Wizard.Clone
+            Dim old_wizard As Archivi.Wizard = progettoCorrente.Wizard.Clone
             Dim old_valori_dati_generali() As String = {progettoCorrente.NomeProgetto, progettoCorrente.AnnoCostruzione, progettoCorrente.istanzaComune.Provincia, progettoCorrente.Comune, progettoCorrente.Indirizzo,
             progettoCorrente.NCivico, progettoCorrente.IDProprietario, progettoCorrente.IDTecnicoCertificatore, progettoCorrente.APE2015_OggettoAttestato, progettoCorrente.Wizard.DatASopralluogo,
             progettoCorrente.Wizard.ColoreFinitura, progettoCorrente.MotivoRilascio, progettoCorrente.MotivoRilascio_ALTRO, progettoCorrente.NCertificato,

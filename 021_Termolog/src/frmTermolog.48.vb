@@ -84,18 +84,18 @@ Partial Public Class frmTermolog
             guidUI = frmEsporta.GUID_UI
             ' Choosing the building itself means a whole-building export, so guidUI is cleared
             ' and every later "" check follows that path.
-            If guidUI = edificio.GUID Then
+            If guidUI = pEdificio.GUID Then
                 guidUI = ""
             End If
             Dim ParamEx As clGlobal.E_COSA_CALCOLO
             clGlobal.OutputXML_IMPIANTO_ParametriDefault(ParamEx)
-            Dim datiEdificio As New Archivi.Risultati.Stampa.clCertificazionePerStampa("", FolderTemp, IIf(guidUI = "", edificio.GUID, guidUI), False, False, False, False, "", ParamEx)
+            Dim datiEdificio As New Archivi.Risultati.Stampa.clCertificazionePerStampa("", FolderTemp, IIf(guidUI = "", pEdificio.GUID, guidUI), False, False, False, False, "", ParamEx)
             Dim connessione As System.Data.SqlServerCe.SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(connessione, Programma.Nome_dbRelazioneCorrente(FolderTemp), True)
             Dim ColInv As New Archivi.Edificio.clCollezioneDispersioni_11300(prog, clGlobal.folderTemp)
             Dim DispMlin As New Archivi.Elementi.Finestra()
             Dim DispCDT As New Archivi.Elementi.Opaca()
-            For Each unita As Archivi.Edificio.UnitàImmobiliare In edificio.UnitàImmobiliari
+            For Each unita As Archivi.Edificio.UnitàImmobiliare In pEdificio.UnitàImmobiliari
                 ' When one unit is selected, every other unit is skipped entirely.
                 If guidUI <> "" AndAlso unita.GUID <> guidUI Then GoTo avanti
                 supTot = supTot + unita.Superficie_2013
@@ -263,11 +263,11 @@ avanti:
             ' single-unit export takes the first one serving a heating or hot-water plant
             ' collected above.
             If guidUI = "" Then
-                If edificio.Get_SolariTermici_Attivi("STATODIFATTO").Count > 0 Then
-                    solTermico = edificio.Get_SolariTermici_Attivi("STATODIFATTO")(0)
+                If pEdificio.Get_SolariTermici_Attivi("STATODIFATTO").Count > 0 Then
+                    solTermico = pEdificio.Get_SolariTermici_Attivi("STATODIFATTO")(0)
                 End If
             Else
-                For Each sltrm As cl_SolareTermico In edificio.Get_SolariTermici_Attivi("STATODIFATTO")
+                For Each sltrm As cl_SolareTermico In pEdificio.Get_SolariTermici_Attivi("STATODIFATTO")
                     If sltrm.boolServoH Then
                         If GeneratoriH.Contains(sltrm.GUID_SI_H) Then
                             solTermico = sltrm
@@ -297,20 +297,20 @@ avanti:
             '------------------SOLARE FOTOVOLTAICO
             Dim solFOTO As cl_SolareFotovoltaico = Nothing
             If guidUI = "" Then
-                If edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Count > 0 Then
-                    solFOTO = edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Item(0)
+                If pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Count > 0 Then
+                    solFOTO = pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Item(0)
                 End If
             Else
                 ' The first PV system serving the unit wins. If none does, the first
                 ' common-parts system is used instead.
-                For Each sltrm As cl_SolareFotovoltaico In edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", True)
+                For Each sltrm As cl_SolareFotovoltaico In pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", True)
                     If sltrm.ServeUI(guidUI) Then
                         solFOTO = sltrm
                         Exit For
                     End If
                 Next
                 If solFOTO Is Nothing Then
-                    For Each sltrm As cl_SolareFotovoltaico In edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
+                    For Each sltrm As cl_SolareFotovoltaico In pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
                         If sltrm.DiPartiComuni Then
                             solFOTO = sltrm
                             Exit For
@@ -340,9 +340,9 @@ avanti:
             oCasa.fabbisognoRiscaldamento.Ht = datiEdificio.HprimoT_PRO
             ' For a multi-unit whole-building export, HprimoT_PRO is replaced by a value
             ' recomputed over all heated zones of the envelope.
-            If String.IsNullOrEmpty(guidUI) AndAlso edificio.UnitàImmobiliari.Count > 1 Then
-                Dim FInv = mdRisultati11300.CalcolaInvolucro(edificio.GUID, E_QUANTO_CALCOLO.TUTTI, edificio, prog, clGlobal.folderTemp)
-                Dim x = New cl11300_2017("", edificio, prog, clGlobal.folderTemp, 0, "STATODIFATTO", "STATODIFATTO", True)
+            If String.IsNullOrEmpty(guidUI) AndAlso pEdificio.UnitàImmobiliari.Count > 1 Then
+                Dim FInv = mdRisultati11300.CalcolaInvolucro(pEdificio.GUID, E_QUANTO_CALCOLO.TUTTI, pEdificio, prog, clGlobal.folderTemp)
+                Dim x = New cl11300_2017("", pEdificio, prog, clGlobal.folderTemp, 0, "STATODIFATTO", "STATODIFATTO", True)
                 oCasa.fabbisognoRiscaldamento.Ht = x.Epix7_HprimoT(FInv.ZoneRiscaldate_INV, "")
             End If
             ' A zero or missing divisor inside the Ht calculation can give Infinity or NaN.
@@ -365,7 +365,7 @@ avanti:
             Else
                 ' The unit name passes through ControlloNomeFile with "_" as the replacement,
                 ' so the result is usable in a file name.
-                strNomeEX = strNomeEX & "_" & ControlliStringhe.ControlloNomeFile(edificio.UnitàImmobiliari.Find(frmEsporta.GUID_UI).Nome, "_") & ".xml"
+                strNomeEX = strNomeEX & "_" & ControlliStringhe.ControlloNomeFile(pEdificio.UnitàImmobiliari.Find(frmEsporta.GUID_UI).Nome, "_") & ".xml"
             End If
             oCasa.Salva(strNomeEX)
             ' Explorer opens with the file selected only if the save actually produced it.
@@ -410,7 +410,7 @@ avanti:
             CtrDispersioni1.Uso_Calcola()
         End If
 
-        Dim controllaCodici = New CASACLIMA_PRO.clCASACLIMA_PRO_Controlli(edificio.GUID)
+        Dim controllaCodici = New CASACLIMA_PRO.clCASACLIMA_PRO_Controlli(pEdificio.GUID)
         ' Every dispersion needs a unique code. Declining aborts the export. Accepting
         ' regenerates the codes and saves the table before the dialog opens.
         If Not controllaCodici.ControllaCodici() Then

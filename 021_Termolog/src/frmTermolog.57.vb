@@ -1146,9 +1146,9 @@ Partial Public Class frmTermolog
     ''' A project opened or made: the structure page's tree of the project's structures emptied, so the page builds it
     ''' again from the new project when shown (the general archive's tree stays, as closing the project leaves it).
     ''' </summary>
-    Private Sub Strutture_Reset()
+    Private Sub Strutture_Reset(Optional ByVal generale As Boolean = False)
         On Error Resume Next
-        If CtrHOME_DatiGenerali_Strutture1 IsNot Nothing Then SelezioneStrutture.Reset(False)
+        If CtrHOME_DatiGenerali_Strutture1 IsNot Nothing Then SelezioneStrutture.Reset(generale)
     End Sub
 
 #End Region

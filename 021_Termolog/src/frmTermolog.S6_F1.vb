@@ -97,7 +97,7 @@ Partial Public Class frmTermolog
     ''' After the project's options changed elsewhere: the project written (salva) and read back, then the window
     ''' (caption, tabs, general data) shown again from it.
     ''' </summary>
-    Private Sub Relazione_aggiornaTuttoCon_ProgettoCorrente(ByVal salva As Boolean)
+    Private Sub Relazione_aggiornaTuttoCon_ProgettoCorrente(Optional ByVal salva As Boolean = True)
         On Error Resume Next
         If salva Then progettoCorrente.Salva(False)
         Relazione_AggiornaIstanzaProgetto()
@@ -363,6 +363,56 @@ Partial Public Class frmTermolog
         On Error Resume Next
         Dim CT = pEdificio.CentraliTermiche.Find(GUID_CT)
         If CT IsNot Nothing Then pEdificio.CentraliTermiche.Remove(CT)
+    End Sub
+
+#End Region
+
+#Region "STAMPA / INVOLUCRO (pulsanti)"
+
+    ''' <summary>
+    ''' The fee button's menu: one entry per unit (its name, which the fee form reads) opening the fee form.
+    ''' </summary>
+    Private Sub creaButtonCompensiUI(ByVal buttonStampa As DevComponents.DotNetBar.ButtonItem)
+        On Error Resume Next
+        buttonStampa.SubItems.Clear()
+        For Each UI As Archivi.Edificio.UnitàImmobiliare In pEdificio.UnitàImmobiliari
+            Dim btnST As New DevComponents.DotNetBar.ButtonItem
+            btnST.Text = UI.Nome
+            btnST.Image = My.Resources.compensi_24
+            btnST.Tag = "UI_" & UI.GUID
+            buttonStampa.SubItems.Add(btnST)
+            AddHandler btnST.Click, AddressOf apriPreformCompensi
+        Next
+        buttonStampa.AutoExpandOnClick = buttonStampa.SubItems.Count > 0
+    End Sub
+
+    ''' <summary>The envelope table's "import": the dispersions read from a spreadsheet, then the table shown again.</summary>
+    Private Sub btnInvolucro_ImportaExcel_Click(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Using f As New frmImportaDispersioniExcel(FolderTemp, progettoCorrente)
+            If f.ShowDialog(Me) = DialogResult.OK Then CtrDispersioni1.Ricarica()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' "Automatic overhangs": the building keeps whether overhanging roofs shade its walls (Tag "A": the state is being
+    ''' loaded from the building, nothing to do).
+    ''' </summary>
+    Private Sub btnInvolucro_AggettiAuto_CheckedChanged(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Dim b = CType(sender, DevComponents.DotNetBar.ButtonItem)
+        If b.Tag = "A" Then Exit Sub
+        pEdificio.AggettiAutomatici_CopertureAggettanti = b.Checked
+        CtrDispersioni1.Ig1.Refresh()
+    End Sub
+
+    ''' <summary>"Automatic shading calculation": kept by the building (Tag "A": loading, nothing to do).</summary>
+    Private Sub btnInvolucro_CalcoloAggettiAutomatico_CheckedChanged(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Dim b = CType(sender, DevComponents.DotNetBar.ButtonItem)
+        If b.Tag = "A" Then Exit Sub
+        pEdificio.AggettiAutomatici = b.Checked
+        CtrDispersioni1.Ig1.Refresh()
     End Sub
 
 #End Region
