@@ -345,7 +345,7 @@ Partial Public Class frmTermolog
         End If
 
         ' per aggiornare l'edificio all'interno della ctrdispersioni (forse ri-lanciava un evento ?)
-        CtrDispersioni1.AggiornaStrutture()
+        CtrDispersioni1.AggiornaStrutture(True)
         Relazione_AggiornaHome_DatiGenerali_Strutture()
 
         ' Leaves a right-hand panel of cWidthWizard pixels when isLogical is set, otherwise 300.

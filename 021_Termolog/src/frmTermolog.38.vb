@@ -226,7 +226,7 @@ Partial Public Class frmTermolog
         Dim ID_Zr As Integer = CtrHOME_Zone1.CtrLeZone1.Id_ElementoSelezionato
 
         Dim ZR = New clZonaRiscaldata_11300(progettoCorrente, FolderTemp)
-        ZR.readFromDB(Nothing, ID_Zr, True)
+        ZR.readFromDB(Nothing, ID_Zr, True, False)
 
 
         Dim nome_nuova_zona As String = InputBox(My.Resources.Digita_il_nome_della_nuova_zon, My.Resources.Duplica_la_zona & ZR.Descrizione & "]", ClGlobal.prog.IstanzaProprieta.GetNomeNuovaZona("Zona"), -1, -1).Trim

@@ -132,11 +132,11 @@ Partial Public Class frmTermolog
 
             Dim COLL As New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
 
-            COLL.RetrieveFromDB_SoloEdificiConfinanti()
+            COLL.RetrieveFromDB_SoloEdificiConfinanti(Nothing)
 
             For Each ZC As Archivi.Edificio.clZonaConfinante In COLL
 
-                Dim Bpicco As Double = Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
+                Dim Bpicco As Double = Archivi.Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
 
                 ZC.B_picco = Bpicco
                 ZC.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp))
@@ -253,11 +253,11 @@ Partial Public Class frmTermolog
 
             Dim COLL As New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
 
-            COLL.RetrieveFromDB_SoloEdificiConfinanti()
+            COLL.RetrieveFromDB_SoloEdificiConfinanti(Nothing)
 
             For Each ZC As Archivi.Edificio.clZonaConfinante In COLL
 
-                Dim Bpicco As Double = Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
+                Dim Bpicco As Double = Archivi.Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
 
                 ZC.B_picco = Bpicco
                 ZC.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp))
@@ -351,7 +351,7 @@ Partial Public Class frmTermolog
 
         formDiagnosi.Hide()
 
-        IO_SalvaEComprimi_Relazione()
+        IO_SalvaEComprimi_Relazione(False)
 
         If Not File.Exists(Programma.PathRelXCorrente) Then
 
@@ -372,11 +372,11 @@ Partial Public Class frmTermolog
 
         Dim COLL As New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, FolderTemp)
 
-        COLL.RetrieveFromDB_SoloEdificiConfinanti()
+        COLL.RetrieveFromDB_SoloEdificiConfinanti(Nothing)
 
         For Each ZC As Archivi.Edificio.clZonaConfinante In COLL
 
-            Dim Bpicco As Double = Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
+            Dim Bpicco As Double = Archivi.Edificio.clZonaConfinante.Aggiorna_B_Picco_EdificioConfinante(False, progettoCorrente, ZC.bool_OccupazioneContinua, ZC.bool_StessoFabbricato, ZC.Uim, ZC.Uem, ZC.Pindex)
 
             ZC.B_picco = Bpicco
             ZC.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp))
@@ -639,7 +639,7 @@ Partial Public Class frmTermolog
 
         On Error Resume Next
 
-        Stampa_ACE_Legge90(E_COSA_STAMPO.CERTIFICAZIONE, pEdificio.GUID)
+        Stampa_ACE_Legge90(E_COSA_STAMPO.CERTIFICAZIONE, pEdificio.GUID, "", False, False)
 
         Dim PathAPE_SF As String = Path.Combine(ClGlobal.folderTemp, StampaGenerica.NomeDOC_ACE_OUTPUT(E_COSA_STAMPO.CERTIFICAZIONE, pEdificio.GUID))
         Dim PathAPE_CONV As String = Path.Combine(ClGlobal.folderTemp, StampaGenerica.NomeDOC_APECONVENEVLARIX(E_COSA_STAMPO.CERTIFICAZIONE, pEdificio.GUID))

@@ -21,7 +21,7 @@ Partial Public Class frmTermolog
         ' With On Error Resume Next a failing step moves on to the next line, so the restore of
         ' Decreto and MotivoRilascio after the dialog still runs.
         On Error Resume Next
-        If Not AbilitatoSuperBonus(True) Then Exit Sub
+        If Not Abilitazione.AbilitatoSuperBonus(True) Then Exit Sub
         ' Decreto and MotivoRilascio are switched to the Superbonus values only while the export
         ' dialog is open, then put back, so the saved project keeps its own values.
         Dim oldDecreto As Integer = progettoCorrente.Decreto
@@ -36,7 +36,7 @@ Partial Public Class frmTermolog
     End Sub
     Private Sub SuperBonus_EsportaXML_IN()
         On Error Resume Next
-        If Not AbilitatoSuperBonus(True) Then Exit Sub ' se non abilitato esco
+        If Not Abilitazione.AbilitatoSuperBonus(True) Then Exit Sub ' se non abilitato esco
         If ClGlobal.prog.SuperBonusProgettista Then
             SuperBonus_EsportaXML_SF()
             Exit Sub
@@ -235,7 +235,7 @@ Partial Public Class frmTermolog
         ' Stampo con il SIX_SuperBonusClimaica
         ' RIPRISTINO LO SDF
         ' controllo comunque che sia stato calcolato e verificato tutto altrimenti lo faccio calcolare
-        If Not AbilitatoSuperBonus(True) Then Exit Sub
+        If Not Abilitazione.AbilitatoSuperBonus(True) Then Exit Sub
         ' Stops when the user chose to go to the verifications. Continuing prints with whatever
         ' data exists.
         If Not ControllaCalcoloVerificheStampa() Then Exit Sub
@@ -318,7 +318,7 @@ Partial Public Class frmTermolog
         ' Ma lo faccio su scenario selezionato. Questo significa che devo controllare lo scenario selezionato che, siccome è solo uno, lo posso prendere direttamente.
         On Error Resume Next
 
-        If Not AbilitatoSuperBonus(True) Then Exit Sub
+        If Not Abilitazione.AbilitatoSuperBonus(True) Then Exit Sub
         Dim sdf As Archivi.Certificazione.ScenarioDaApplicare = Nothing
         If progettoCorrente.SuperBonusCertificatore Then
             Dim scenari As New Archivi.Certificazione.Scenari(pEdificio.GUID, ClGlobal.folderTemp)

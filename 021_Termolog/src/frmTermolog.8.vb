@@ -208,7 +208,7 @@ Partial Public Class frmTermolog
 
       Me.lblStatus.Text = My.Resources.Aggiorno_elenco_ultimi_files
       ' CREO LA PILA DEI FILE APERTI DI RECENTE
-      IO_PushFile()
+      IO_PushFile(False)
       UltimaRelazioneAperta = PathRelXCorrente
 
     End If
@@ -458,8 +458,8 @@ Partial Public Class frmTermolog
     pAutosave = True
     Wizard_AggiornaCheck()
 
-    Call clDatabase.ArmonizzaImpianti(ProgressBar, lblStatus)
-    Call clDatabase.ArmonizzaInvolucro(ProgressBar, lblStatus)
+    Call clDatabase.ArmonizzaImpianti(ProgressBar, lblStatus, False)
+    Call clDatabase.ArmonizzaInvolucro(ProgressBar, lblStatus, False)
 
     Me.CtrDispersioni1.Ricarica()
 
