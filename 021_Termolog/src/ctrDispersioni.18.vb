@@ -160,7 +160,7 @@ piccolaParco:
             Case E_TIPO.STRU_V_TERRENO
                 tt = E_TIPO_STRUTTURA.PRECALCOLATA
             Case E_TIPO.PRECALCOLATA
-                Dim pre As New Elementi.Precalcolata()
+                Dim pre As New TERMOLOG.Archivi.Elementi.Precalcolata()
                 pre.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), id, Nothing)
                 ' The zero-capacity message is only informational. The edit event is still raised
                 ' afterwards.

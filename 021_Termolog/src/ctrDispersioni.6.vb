@@ -392,7 +392,7 @@ Partial Public Class ctrDispersioni
             ' Rooms are recognised again without prompts, and only when the building has rooms.
             If cappottoInterno = True Then
                 If ClGlobal.edificio.HaLocali Then
-                    frm.CtrDispersioni1.Ig1.Locali_RiconosciAutomaticamente(chiediAiuto:=False, RiconoscimentoGuidato:=False)
+                    frm.CtrDispersioni1.Ig1.Locali_RiconosciAutomaticamente(suSelezione:=False, undoRedo:=False)
                 End If
             End If
 
@@ -401,13 +401,13 @@ Partial Public Class ctrDispersioni
             ' any strip, so no progress is visible.
             If ss.scenarioSelezionato.HaSostituzioneDiOpache(True) = True OrElse
                                  ss.scenarioSelezionato.HaSostituzioneDiSerramenti = True Then
-                frm.CtrDispersioni1.Ig1.Dispersioni_SalvaSuTabella(StringaConnessione:=nomeTabella,
-                                                                           Trif:=ClGlobal.prog.istanzaComune.TRif,
+                frm.CtrDispersioni1.Ig1.Dispersioni_SalvaSuTabella(nomeDB:=nomeTabella,
+                                                                           TempProgetto:=ClGlobal.prog.istanzaComune.TRif,
                                                                    progetto:=ClGlobal.prog, progressabar:=New ToolStripProgressBar,
                                                                    analizzaTutto:=False)
                 frm.CtrDispersioni1.TabellaDispersioni_Mostra()
 
-                frm.CtrDispersioni1.TabellaDispersioni_Salva()
+                frm.CtrDispersioni1.TabellaDispersioni_Salva(False)
             End If
 
         Else

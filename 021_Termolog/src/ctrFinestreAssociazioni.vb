@@ -1390,15 +1390,15 @@ esci:
         Select Case stringa.ToLower
             ' Matching is case-insensitive. Unknown text returns 0.
             Case "davanzale"
-                toReturn = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_DAVANZALE
+                toReturn = E_POSIZIONE.E_DAVANZALE
             Case "architrave"
-                toReturn = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_ARCHITRAVE
+                toReturn = E_POSIZIONE.E_ARCHITRAVE
             Case "mazzette laterali"
-                toReturn = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_MAZZETTE
+                toReturn = E_POSIZIONE.E_MAZZETTE
             Case "intero perimetro"
-                toReturn = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_FINESTRA
+                toReturn = E_POSIZIONE.E_FINESTRA
             Case "altro"
-                toReturn = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.ALTRO
+                toReturn = E_POSIZIONE.ALTRO
             Case Else ' Not yet
         End Select
         Return toReturn
@@ -1410,15 +1410,15 @@ esci:
         Dim toReturn As String
 
         Select Case index
-            Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_DAVANZALE
+            Case E_POSIZIONE.E_DAVANZALE
                 toReturn = "Davanzale"
-            Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_ARCHITRAVE
+            Case E_POSIZIONE.E_ARCHITRAVE
                 toReturn = "Architrave"
-            Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_MAZZETTE
+            Case E_POSIZIONE.E_MAZZETTE
                 toReturn = "Mazzette laterali"
-            Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.E_FINESTRA
+            Case E_POSIZIONE.E_FINESTRA
                 toReturn = "Intero perimetro"
-            Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.POSIZIONE.ALTRO
+            Case E_POSIZIONE.ALTRO
                 toReturn = "Altro"
             ' Unknown index returns Nothing.
             Case Else ' Not yet

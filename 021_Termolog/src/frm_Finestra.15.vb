@@ -198,7 +198,6 @@ Partial Public Class frm_Finestra
                                                        NomeAmico,
                                                        TelefonoAmico,
                                                        NomeComuneVive,
-                                                       SiglaVive,
                                                        "")
 
                 If email = "" Or pass = "" Then

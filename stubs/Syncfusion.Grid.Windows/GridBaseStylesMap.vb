@@ -18,6 +18,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             Next
         End Sub
 
+        ' A map of its own holding the same named styles (another grid made to look like this one).
+        Public Function Clone() As Object
+            Dim m As New GridBaseStylesMap()
+            m.AddRange(Me.ToArray())
+            Return m
+        End Function
+
         Protected Overrides Function GetKeyForItem(item As GridBaseStyle) As String
             Return item.Name
         End Function

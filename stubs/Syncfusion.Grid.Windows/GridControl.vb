@@ -68,10 +68,13 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return Model.CoveredRanges
             End Get
         End Property
-        Public ReadOnly Property BaseStylesMap As GridBaseStylesMap
+        Public Property BaseStylesMap As GridBaseStylesMap
             Get
                 Return Model.BaseStylesMap
             End Get
+            Set(value As GridBaseStylesMap)
+                Model.BaseStylesMap = value
+            End Set
         End Property
         Public ReadOnly Property CommandStack As GridCommandStack
             Get

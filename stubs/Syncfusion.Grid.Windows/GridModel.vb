@@ -15,7 +15,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public ReadOnly Property CoveredRanges As New GridModelCoveredRanges
         Public ReadOnly Property CommandStack As New GridCommandStack
         Public ReadOnly Property Options As New GridModelOptions
-        Public ReadOnly Property BaseStylesMap As New GridBaseStylesMap
+        Public Property BaseStylesMap As New GridBaseStylesMap
         Public ReadOnly Property CurrentCell As New GridCurrentCell
         Public ReadOnly Property CutPaste As GridCutPaste
         Private ReadOnly rowStyles As New Dictionary(Of Integer, GridStyleInfo)

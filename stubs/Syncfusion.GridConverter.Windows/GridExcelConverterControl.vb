@@ -6,6 +6,18 @@ Namespace Syncfusion.GridExcelConverter
         Public Property ExportImage As Boolean
         Public Property AutoFitColumns As Boolean
 
+        ' What the export does with hidden columns and rows: ExportAllVisibleCells leaves them out as ConverterOptions.Visible does.
+        Public Enum ExportHiddenColumns
+            ExportAll
+            ExportAllVisibleCells
+        End Enum
+        Public Enum ExportHiddenRows
+            ExportAll
+            ExportAllVisibleCells
+        End Enum
+        Public Property ExportHiddenColumnsMode As ExportHiddenColumns
+        Public Property ExportHiddenRowsMode As ExportHiddenRows
+
         ' Writes the model to a new workbook file (first sheet).
         Public Sub GridToExcel(model As Syncfusion.Windows.Forms.Grid.GridModel, fileName As String, Optional options As ConverterOptions = ConverterOptions.Default)
             Using engine As New Syncfusion.XlsIO.ExcelEngine()
@@ -21,11 +33,11 @@ Namespace Syncfusion.GridExcelConverter
             Dim c0 As Integer = If(options.HasFlag(ConverterOptions.RowHeaders), 0, 1)
             Dim xr As Integer = 0
             For r As Integer = r0 To model.RowCount
-                If options.HasFlag(ConverterOptions.Visible) AndAlso model.HideRows(r) Then Continue For
+                If (options.HasFlag(ConverterOptions.Visible) OrElse ExportHiddenRowsMode = ExportHiddenRows.ExportAllVisibleCells) AndAlso model.HideRows(r) Then Continue For
                 xr += 1
                 Dim xc As Integer = 0
                 For c As Integer = c0 To model.ColCount
-                    If options.HasFlag(ConverterOptions.Visible) AndAlso model.HideCols(c) Then Continue For
+                    If (options.HasFlag(ConverterOptions.Visible) OrElse ExportHiddenColumnsMode = ExportHiddenColumns.ExportAllVisibleCells) AndAlso model.HideCols(c) Then Continue For
                     xc += 1
                     Dim t As String = model(r, c).Text
                     If t = "" Then Continue For
