@@ -417,4 +417,86 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STAMPA (menu APE) / HELP"
+
+    ''' <summary>
+    ''' The certificate button's menu: one entry per unit (with centralised heating only where the project lets a unit have
+    ''' its own certificate, then the whole building), each with the formats Crea_ButtonMenu_APE_Annuncio_Immobiliare_2014_
+    ''' Legge90_2 adds; tags "UI_"/"EI_" and the GUID, as the 2023 menu makes them.
+    ''' </summary>
+    Private Sub Crea_ButtonMenu_APE_Annuncio_Immobiliare_2014_Legge90_1(buttonStampa As DevComponents.DotNetBar.ButtonItem)
+        On Error Resume Next
+        buttonStampa.SubItems.Clear()
+        buttonStampa.AutoExpandOnClick = True
+        Dim voci As New List(Of DevComponents.DotNetBar.ButtonItem)
+        If pEdificio.CENTRALIZZATO_Riscaldamento Then
+            If StampaGenerica.Permesso_ACE_PerUnitaimmobiliare(progettoCorrente) AndAlso pEdificio.UnitàImmobiliari.Count > 1 Then
+                For Each UI As Archivi.Edificio.UnitàImmobiliare In pEdificio.UnitàImmobiliari
+                    voci.Add(New DevComponents.DotNetBar.ButtonItem("", UI.Nome & My.Resources.Resources._br_font_color_Gray_Stampa_l_A0) With {.Tag = "UI_" & UI.GUID})
+                Next
+            End If
+            Dim intero As New DevComponents.DotNetBar.ButtonItem With {.Tag = "EI_" & pEdificio.GUID}
+            If pEdificio.UnitàImmobiliari.Count = 1 Then
+                intero.Text = pEdificio.UnitàImmobiliari(0).Nome & My.Resources.Resources._br_font_color_Gray_Stampa_l_A0
+            Else
+                intero.BeginGroup = True
+                intero.Text = My.Resources.Resources.Intero_edificio_br_font_color_0
+            End If
+            voci.Add(intero)
+        Else
+            For Each UI As Archivi.Edificio.UnitàImmobiliare In pEdificio.UnitàImmobiliari
+                voci.Add(New DevComponents.DotNetBar.ButtonItem("", UI.Nome & My.Resources.Resources._br_font_color_Gray_Stampa_l_A0) With {.Tag = "EI_" & UI.GUID})
+            Next
+        End If
+        For Each voce In voci
+            voce.Image = My.Resources.Document
+            voce.AutoExpandOnClick = True
+            Crea_ButtonMenu_APE_Annuncio_Immobiliare_2014_Legge90_2(voce)
+            buttonStampa.SubItems.Add(voce)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The certificate XML button: outside Lombardy a click exports the national XML (as the calculation tab's export
+    ''' does); in Lombardy it opens its CEER/CENED 2.0 entries.
+    ''' </summary>
+    Private Sub Crea_ButtonMenu_APE_2023(buttonStampa As DevComponents.DotNetBar.ButtonItem)
+        On Error Resume Next
+        RemoveHandler buttonStampa.Click, AddressOf btnCalcolo_Esportare_Catasto_Click
+        If Not progettoCorrente.IsLombardia Then AddHandler buttonStampa.Click, AddressOf btnCalcolo_Esportare_Catasto_Click
+    End Sub
+
+    ''' <summary>The module the help names for the open report (its statistics module), or the program's.</summary>
+    Private Function modulo() As String
+        On Error Resume Next
+        If progettoCorrente Is Nothing Then Return "TERMOLOG"
+        Return progettoCorrente.moduloStat().ToString()
+    End Function
+
+    ''' <summary>
+    ''' The help's "ticket": the ticket form; when the ticket asks for the file, the report is saved and sent zipped with a
+    ''' picture of the screen (as the plant program's ticket does).
+    ''' </summary>
+    Private Sub btnHelp_UpLoad_Click(sender As Object, e As EventArgs)
+        On Error Resume Next
+        Using f As New frmTicketNew
+            f.Modulo = modulo()
+            f.Note = ""
+            If f.ShowDialog() <> DialogResult.OK OrElse f.IDTicket <= 0 OrElse Not f.FileRichiesto Then Exit Sub
+            Dim pathDomanda As String = Path.Combine(Programma.Folder_Assistenza, "domanda.txt")
+            If File.Exists(pathDomanda) Then File.Delete(pathDomanda)
+            File.WriteAllText(pathDomanda, f.TestoCompleto)
+            Supporto.FotografaSchermo(Me.Handle, modulo(), True, "")
+            IO_SalvaEComprimi_Relazione(False)
+            If File.Exists(PathRelXCorrente) Then
+                Dim screenshot = My.Computer.FileSystem.GetFiles(FolderTemp, FileIO.SearchOption.SearchAllSubDirectories, "screenshot_*.jpg")
+                Supporto.CreaFileZIPPerAssistenza(PathRelXCorrente, True, True, f.IDTicket, f.Archivi, screenshot)
+            Else
+                MsgBox(My.Resources.Per_inviare_il_file_all_assist, MsgBoxStyle.Information, My.Resources.Attenzione)
+            End If
+        End Using
+    End Sub
+
+#End Region
+
 End Class
