@@ -82,7 +82,7 @@ Partial Public Class EstesoV5
             For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
                 If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> GUID AndAlso Not interoEdificio Then Continue For
                 ' The zona parameter is ByVal, so reassigning it here does not affect the caller.
-                zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+                zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
 
                 For Each ramificazione In zona.Ramificazioni_H
                     If ramificazione.GUID_SI = cen.GUID_SI_H Then
@@ -114,10 +114,10 @@ Partial Public Class EstesoV5
                     daticalcolo.impianti(i).distribuzione(n) = New APEV5.documentoDatiCalcoloImpiantoCircuito
                 End If
                 Select Case ed.SistemiImpiantistici_H.Find(cen.GUID_SI_H).Tipologia
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         'ESTRAZIONE IMPIANTO AERAULICO
                         DistribuzioneAria(ed.SistemiImpiantistici_H.Find(cen.GUID_SI_H).DistribuzioneAeraulica, i, daticalcolo.impianti(i).distribuzione(0), False)
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         'ESTRAZIONE IMPIANTO IDRONICO
                         DistribuzioneAcqua(cen.GUID_SI_H, ed.SistemiImpiantistici_H.Find(cen.GUID_SI_H).DistribuzioneIdronica, i, daticalcolo.impianti(i).distribuzione(0), False)
                     ' A direct system has no distribution data of its own. An empty air circuit,
@@ -235,7 +235,7 @@ Partial Public Class EstesoV5
             Dim ramificazionePresente As Boolean = False
             For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
                 If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> GUID AndAlso Not interoEdificio Then Continue For
-                zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+                zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
 
                 For Each ramificazione In zona.Ramificazioni_W
                     If ramificazione.GUID_SI = cen.GUID_SI_W Then
@@ -340,7 +340,7 @@ Partial Public Class EstesoV5
             Dim C = New APEV5.documentoDatiCalcoloImpiantoServizioRaffrescamento
             For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
                 If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> GUID AndAlso Not interoEdificio Then Continue For
-                zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+                zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
 
                 For Each ramificazione In zona.Ramificazioni_C
                     If ramificazione.GUID_SI = cen.GUID_SI_C Then
@@ -364,12 +364,12 @@ Partial Public Class EstesoV5
                 End If
                 daticalcolo.impianti(i).distribuzione(0) = New APEV5.documentoDatiCalcoloImpiantoCircuito
                 Select Case ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).Tipologia
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         'ESTRAZIONE IMPIANTO AERAULICO
 
                         DistribuzioneAria(ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneAeraulica, i, daticalcolo.impianti(i).distribuzione(0), True)
 
-                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronica
+                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         'ESTRAZIONE IMPIANTO IDRONICO
                         DistribuzioneAcqua(cen.GUID_SI_C, ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneIdronica, i, daticalcolo.impianti(i).distribuzione(0), True)
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
@@ -478,7 +478,7 @@ Partial Public Class EstesoV5
         Dim j3 As Integer = 0
         For j = 0 To prg.IstanzaProprieta.gb_numZone - 1
             If prg.IstanzaProprieta.gb_Zone(j + 1).GUIDUI_ZR <> ui.GUID AndAlso ui.GUID <> Archivi.ClGlobal.edificio.GUID AndAlso GUID <> "" Then Continue For
-            zona = Me(prg.IstanzaProprieta.gb_Zone(j + 1).id)
+            zona = GetZona(prg.IstanzaProprieta.gb_Zone(j + 1).id)
             daticalcolo.impianti(i).servizio.ventilazione.listaZone(j3) = GetCampoID("V_" & zona.Descrizione)
 
             For k2 = 0 To zona.collLocali.Count - 1
@@ -521,7 +521,7 @@ Partial Public Class EstesoV5
 
                     ' Each matching solar plant is loaded from its file in the temporary folder
                     ' and appended by SolareTermico.
-                    Dim slr As New Solare.clSolare(impiantoSolare.nomeFileSlrX(foldertemp), File_DB, foldertemp, True, False, False, True)
+                    Dim slr As New Archivi.Solare.clSolare(impiantoSolare.nomeFileSlrX(foldertemp), File_DB, foldertemp, True, False, False, True)
                     slr.Carica(True)
                     SolareTermico(slr, i, daticalcolo.impianti)
                 End If

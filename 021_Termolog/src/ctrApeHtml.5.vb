@@ -40,7 +40,7 @@ Partial Public Class ctrApeHtml
         Dim lombardia As Boolean = ClGlobal.prog.IsLombardia
         Dim emiliaromagna As Boolean = ClGlobal.prog.IsEmiliaRomagna
         Dim isbolzano As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.TRENTINO_ALTO_ADIGE
-        Dim CalabriaSicilia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.ABRUZZO_CALABRIA_SICILIA
+        Dim CalabriaSicilia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.Calabria
         Dim isVeneto As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.VENETO
         Dim puglia As Boolean = ClGlobal.prog.istanzaComune.IDRegione = Archivi.Elementi.Comune.E_ID_REGIONE.PUGLIA
         ' Leg90 marks the AQE models, and most page checks below run for only one side of this
@@ -116,7 +116,7 @@ Partial Public Class ctrApeHtml
 
             For i As Integer = 0 To scenari.Count - 1
                 'qui va gestita anche la eventuale condizione di scenario che è pari alla sola impiantistica o parametri invarianti (ossia non option), ma ne facciamo a meno
-                If scenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.NULL Then Continue For
+                If scenari(i).TipoDiIntervento = Scenario.E_TIPO_REN.NONASSEGNATO Then Continue For
                 ' An empty ClasseGLOBALE2 is taken as a scenario that was never calculated, so
                 ' its energy index is not compared.
                 If String.IsNullOrEmpty(scenari(i).ClasseGLOBALE2) Then
@@ -153,7 +153,7 @@ Partial Public Class ctrApeHtml
             ' Zones are numbered from 1 while the loop counts from 0.
             Dim idZona As Integer = i + 1
             Dim listaTemp As New List(Of clDispersione_11300)
-            listaTemp = disps.Where(Function(x) x.ID_ZONE(Nothing) = idZona).ToList()
+            listaTemp = disps.Where(Function(x) x.IDZona = idZona).ToList()
 
             For k As Integer = 0 To listaTemp.Count - 1
                 ' Every dispersion of the zone with zero AreaNetta is reported by name, one
@@ -261,7 +261,7 @@ Partial Public Class ctrApeHtml
 
                     Dim contatoreMat As Integer = 0
                     For k As Integer = 0 To tempOpaca.Materiali.Count - 1
-                        If tempOpaca.Materiali(k).Tipo <> E_TIPO_MATERIALE.CameraAria Then
+                        If tempOpaca.Materiali(k).Tipo <> Archivi.Elementi.Materiale.E_TIPO_MATERIALE.CameraAria Then
                             ' Air cavities never count, and resistance is rounded to four
                             ' decimals, so a layer with R 0.00004 counts as zero. A structure
                             ' left with no counted layer is reported.
@@ -388,7 +388,7 @@ Partial Public Class ctrApeHtml
             End If
 
             'BUG-7631 Scheda Edifici Scolastici dismessa ANIT. Prima scheda non parlante funzionante di riferimento: Cened++ 1.4b
-            If (IsNothing(Me.istanzaAPE.pagina1.codiceScuola) OrElse Me.istanzaAPE.pagina1.codiceScuola.Trim = "") AndAlso Not ClGlobal.prog.IsLombardia AndAlso outputXML.Classificazione = clProgetto.E_CLASSIFICAZIONE.E7 AndAlso Not Leg90 Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("codiceScuola", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))
+            If (IsNothing(Me.istanzaAPE.pagina1.codiceScuola) OrElse Me.istanzaAPE.pagina1.codiceScuola.Trim = "") AndAlso Not ClGlobal.prog.IsLombardia AndAlso outputXML.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_7 AndAlso Not Leg90 Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("codiceScuola", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))
 
             'controllo i sub catastali per quantificarne il numero
             If IsNothing(Me.istanzaAPE.pagina1.comuneCatastale) OrElse Me.istanzaAPE.pagina1.comuneCatastale.Trim = "" Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("comuneCatastale", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))

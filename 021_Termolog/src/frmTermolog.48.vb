@@ -89,7 +89,7 @@ Partial Public Class frmTermolog
             End If
             Dim ParamEx As clGlobal.E_COSA_CALCOLO
             clGlobal.OutputXML_IMPIANTO_ParametriDefault(ParamEx)
-            Dim datiEdificio As New Archivi.Risultati.Stampa.clCertificazionePerStampa("", FolderTemp, IIf(guidUI = "", pEdificio.GUID, guidUI), False, False, False, False, "", ParamEx)
+            Dim datiEdificio As New Archivi.clCertificazione_OUTPUT("", FolderTemp, IIf(guidUI = "", pEdificio.GUID, guidUI), False, False, False, False, "", ParamEx)
             Dim connessione As System.Data.SqlServerCe.SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(connessione, Programma.Nome_dbRelazioneCorrente(FolderTemp), True)
             Dim ColInv As New Archivi.Edificio.clCollezioneDispersioni_11300(prog, clGlobal.folderTemp)
@@ -129,11 +129,11 @@ Partial Public Class frmTermolog
                         ColInv.RetrieveFromDB_TutteLeDispersioniDiZonaRiscaldata(.id, connessione)
                         For Each d In ColInv
                             Select Case d.tipoStrutt
-                                Case clProprietaProgetto.E_TIPO_STRUTTURA.TRASPARENTE
+                                Case clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                                     DispMlin.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(FolderTemp), d.IDStruttura, connessione)
                                     LFinestre.Add(New Tuple(Of String, Double, Double, String)(d.nome, DispMlin.U, DispMlin.primoCoeffTrasmSolare.g_gl_n, d.DirezioneEsteso)) 'crea lista delle finestre per casaclima
-                                Case clProprietaProgetto.E_TIPO_STRUTTURA.VERTICALE,
-                                    clProprietaProgetto.E_TIPO_STRUTTURA.ORIZZONTALE
+                                Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA,
+                                    clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA
                                     ' Layers are deduplicated by dispersion name, so the first
                                     ' occurrence wins. A name is only added once it has been
                                     ' recorded, so a rejected name is checked again when it
@@ -142,10 +142,10 @@ Partial Public Class frmTermolog
                                     ' Only dispersions with no direction are loaded, and the
                                     ' comparison ignores case. Of those, only ground-floor
                                     ' types become layers.
-                                    If d.Verso.ToUpper = clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.NESSUNA).ToUpper Then
+                                    If d.Verso.ToUpper = clGlobal.VERSO_DaEnumAStringa(clGlobal.E_VERSO.Nessuno).ToUpper Then
                                         DispCDT.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(FolderTemp), d.IDStruttura, False, connessione)
-                                        If DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SOLAIO_ON_GROUND OrElse
-                                        DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SOLETTA_CONTROTERRA Then
+                                        If DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO OrElse
+                                        DispCDT.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.CONTROTERRA Then
                                             LStrutt.Add(New Tuple(Of String, Double, Double, Double, Double)(DispCDT.Nome, DispCDT.U, DispCDT.SfasamentoTemporale, DispCDT.SfasamentoAttenuazione, DispCDT.Sfasamento_Y11_Modulo))
                                             ListaNomi.Add(d.nome)
                                         End If
@@ -341,7 +341,7 @@ avanti:
             ' For a multi-unit whole-building export, HprimoT_PRO is replaced by a value
             ' recomputed over all heated zones of the envelope.
             If String.IsNullOrEmpty(guidUI) AndAlso pEdificio.UnitàImmobiliari.Count > 1 Then
-                Dim FInv = mdRisultati11300.CalcolaInvolucro(pEdificio.GUID, E_QUANTO_CALCOLO.TUTTI, pEdificio, prog, clGlobal.folderTemp)
+                Dim FInv = mdRisultati11300.CalcolaInvolucro(pEdificio.GUID, E_QUANTO_CALCOLO.Tutto, pEdificio, prog, clGlobal.folderTemp)
                 Dim x = New cl11300_2017("", pEdificio, prog, clGlobal.folderTemp, 0, "STATODIFATTO", "STATODIFATTO", True)
                 oCasa.fabbisognoRiscaldamento.Ht = x.Epix7_HprimoT(FInv.ZoneRiscaldate_INV, "")
             End If

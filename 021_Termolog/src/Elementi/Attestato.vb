@@ -22,7 +22,7 @@ Namespace Elementi
         Private stato As Label = Nothing
         Private frmStatus As frmStatus
         Private DettagliImpianto As clSalvataggio_DettagliImpianto_2013
-        Private risultati_2013 As clCertificazionePerStampa
+        Private risultati_2013 As clCertificazione_OUTPUT
         Private folderTemp As String = ""
         Private GUID As String = ""
         Private interoEdificio As Boolean
@@ -80,7 +80,9 @@ Namespace Elementi
                 stato.Refresh()
             End If
 
-            DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(Termolog.Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault, _scenarioMigliorato, False, guidscenario, _
+            Dim cosaCalcoloDefault As ClGlobal.E_COSA_CALCOLO
+            ClGlobal.OutputXML_IMPIANTO_ParametriDefault(cosaCalcoloDefault)
+            DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(cosaCalcoloDefault, _scenarioMigliorato, False, guidscenario, _
                                                                        ClGlobal.edificio,
                                                                        ClGlobal.prog,
                                                                        Me.folderTemp, False)
@@ -89,7 +91,7 @@ Namespace Elementi
 
             ' This must be created before SettaUM_2013 and the plant checks below, which both read
             ' it.
-            risultati_2013 = New clCertificazionePerStampa("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  Termolog.Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault)
+            risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  cosaCalcoloDefault)
             SettaUM_2013(risultati_2013)
 
             UsoPompe_HW = False
@@ -343,7 +345,7 @@ Namespace Elementi
         Private Sub SettaUM_2013(Certificazione As clCertificazione_OUTPUT)
             ' The Ep unit of measure depends on the classification of the results passed in, so it
             ' must be set after those results are built.
-            _UM_ = ClGlobal.prog.get_UM_Ep(ClGlobal.E_COSA_CALCOLO.PDC_INV, Certificazione.Classificazione)
+            _UM_ = ClGlobal.prog.UM_Ep(ClGlobal.E_COSA_CALCOLO.PDC_INV, Certificazione.Classificazione)
         End Sub
     End Class
 End Namespace
