@@ -68,7 +68,7 @@ Partial Public Class frmTermolog
                         elem.RetrieveFromId(Programma.Nome_db, f.idUltimoMaterialeInserito, False)
                         Dim idlocaleNew As Integer
                         Dim nomeNew As String = ""
-                        Elementi.clCollezioneMateriali.IniettaElementoLocaleRelazione(elem, File_DB, idlocaleNew, nomeNew, Nothing)
+                        Archivi.Elementi.clCollezioneMateriali.IniettaElementoLocaleRelazione(elem, File_DB, idlocaleNew, nomeNew, Nothing)
                     End If
                 End If
 

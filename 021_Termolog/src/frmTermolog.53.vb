@@ -136,7 +136,7 @@ Partial Public Class frmTermolog
 
             Programma.PathRelXCorrente = PathCerX
             IO_Salva()
-            ModuloAvvia(Modulo.Certificatore, PathCerX, False)
+            ModuloAvvia(Strumenti.Moduli.Modulo.Certificatore, PathCerX, False)
             ' Remember whether Confronta was the active tab before homeApriFile reloads the
             ' project. If it was, the control is rebuilt, marked calculated and given back its
             ' scenario.
@@ -219,7 +219,7 @@ Partial Public Class frmTermolog
             ' reopen the original RelX.
             Programma.PathRelXCorrente = nomeProgettoDaSalvare
             IO_Salva()
-            ModuloAvvia(Modulo.Progettista, nomeProgettoDaSalvare, False)
+            ModuloAvvia(Strumenti.Moduli.Modulo.Progettista, nomeProgettoDaSalvare, False)
             homeApriFile(pathRelX, False)
             Return True
         End If

@@ -125,7 +125,7 @@ Partial Public Class frmTermolog
                 Me.CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.init(Me)
                 Me.CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Carica_Griglia(False)
                 Me.CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Visible = True
-                Me.CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Seleziona_Primo(TERMOLOG.Archivi.ctrLeZone_Servizio_H.E_COSA_STO_FACENDO.E_IMPIANTO)
+                Me.CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Seleziona_Primo(ctrLeZone_Servizio_H.E_COSA_STO_FACENDO.E_IMPIANTO)
 
 
                 RibbonBarClimaInvernale_SI_H.Visible = True
@@ -144,7 +144,7 @@ Partial Public Class frmTermolog
 
                 CtrHOME_ACS1.CtrLeZone_Servizio_W1.Carica_Griglia(False)
                 CtrHOME_ACS1.Visible = True
-                Me.CtrHOME_ACS1.CtrLeZone_Servizio_W1.Seleziona_Primo(TERMOLOG.Archivi.ctrLeZone_Servizio_W.E_COSA_STO_FACENDO.E_IMPIANTO)
+                Me.CtrHOME_ACS1.CtrLeZone_Servizio_W1.Seleziona_Primo(ctrLeZone_Servizio_W.E_COSA_STO_FACENDO.E_IMPIANTO)
 
 
                 btnClimaH_Comprimi.Checked = progettoCorrente.SistemiW_Compressi
@@ -166,7 +166,7 @@ Partial Public Class frmTermolog
                 Me.CtrHOME_ImpiantoC1.CtrLeZone1.init(Me)
                 Me.CtrHOME_ImpiantoC1.CtrLeZone1.Carica_Griglia(False)
                 Me.CtrHOME_ImpiantoC1.CtrLeZone1.Visible = True
-                CtrHOME_ImpiantoC1.CtrLeZone1.Seleziona_Primo(TERMOLOG.Archivi.ctrLeZone_Servizio_C.E_COSA_STO_FACENDO.E_IMPIANTO)
+                CtrHOME_ImpiantoC1.CtrLeZone1.Seleziona_Primo(ctrLeZone_Servizio_C.E_COSA_STO_FACENDO.E_IMPIANTO)
 
                 btnClimaH_Comprimi.Checked = progettoCorrente.SistemiC_Compressi
 
