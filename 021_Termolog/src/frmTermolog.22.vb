@@ -84,7 +84,7 @@ Partial Public Class frmTermolog
         InitButton(btnStampa_Modifica, btnStampa_Modifica.Text, My.Resources.Resources.modifica_24, My.Resources.Modifica, eImagePosition.Top)
         ' Each click flips the Checked state, so Modifica works as an on/off toggle.
         btnStampa_Modifica.AutoCheckOnClick = True
-        InitButton(btnStampa_Salva, btnStampa_Salva.Text, My.Resources.Resources.salva, My.Resources.Salva_il_documento_selezionato, eImagePosition.Top)
+        InitButton(btnStampa_Salva, btnStampa_Salva.Text, Archivi.My.Resources.Resources.salva, My.Resources.Salva_il_documento_selezionato, eImagePosition.Top)
         InitButton(btnStampa_Esporta, btnStampa_Esporta.Text, My.Resources.Resources.esporta_24, "Esporta il documento", eImagePosition.Top)
         InitButton(btnStampa_Elimina, btnStampa_Elimina.Text, My.Resources.Resources.elimina_24, My.Resources.Elimina_il_documento_seleziona, eImagePosition.Top)
         InitButton(btnStampa_Stampa, btnStampa_Stampa.Text, My.Resources.Resources.stampa_16, My.Resources.Stampa_il_documento_selezionat, eImagePosition.Top)

@@ -314,7 +314,7 @@ Partial Public Class frmTermolog
         ' Export is refused on Academy builds and on trial builds with NGP at or below
         ' nrUIRisultati. With the limit of 10, a trial with NGP 10 is refused and one with NGP 11
         ' may export. Or and And evaluate every operand.
-        If Academy() Or (Programma.IsProva() And Programma.NGP <= nrUIRisultati) Then
+        If Abilitazione.Academy() Or (Programma.IsProva() And Programma.NGP <= nrUIRisultati) Then
             MsgBox(String.Format(My.Resources.Questa_funzione_non_è_disponib1, Programma.NomeProgramma2()), vbInformation, My.Resources.Attenzione)
             Programma.Prova_VisualizzaEsempiStampa()
         Else
@@ -440,7 +440,7 @@ Partial Public Class frmTermolog
     ''' </summary>
     Public Sub Termolog_AvviaPonti(Optional NomeFile As String = "")
         On Error Resume Next
-        If AbilitatoPontiTermiciFEM(True) Then
+        If Abilitazione.AbilitatoPontiTermiciFEM(True) Then
             Programma.Termolog_AvviaPonti("", "", Programma.Nome_db, False)
         Else
             Dim form As New frm_Ponte2(Nothing, 0, True, False, FolderTemp, True)

@@ -25,5 +25,12 @@ Namespace DevComponents.DotNetBar
                 Add(i)
             Next
         End Sub
+
+        ' Puts the item at the given place (past the end: last), as the main window's print bar adds its spacer first.
+        Public Overloads Function Add(item As BaseItem, position As Integer) As Integer
+            If position < 0 OrElse position > Count Then position = Count
+            Insert(position, item)
+            Return position
+        End Function
     End Class
 End Namespace
