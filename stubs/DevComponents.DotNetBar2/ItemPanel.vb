@@ -83,5 +83,19 @@ Namespace DevComponents.DotNetBar
 
         ' Kept as set: how the items of a row line up (named by 021's structure window).
         Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
+
+        ' The item picked in the panel (the main window's print list selects the one matching the text typed): a button
+        ' item shows it checked, the one before unchecked.
+        Private _selectedItem As BaseItem
+        Public Property SelectedItem As BaseItem
+            Get
+                Return _selectedItem
+            End Get
+            Set(value As BaseItem)
+                If TypeOf _selectedItem Is ButtonItem Then CType(_selectedItem, ButtonItem).Checked = False
+                _selectedItem = value
+                If TypeOf value Is ButtonItem Then CType(value, ButtonItem).Checked = True
+            End Set
+        End Property
     End Class
 End Namespace
