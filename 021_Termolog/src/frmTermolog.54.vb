@@ -84,7 +84,7 @@ Partial Public Class frmTermolog
 
                 Dim struttureDaStampare As New frmStampa_SelezioneStrutture(True)
                 If struttureDaStampare.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    If struttureDaStampare.StrutturaDaStampare.ContainsKey(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO) AndAlso struttureDaStampare.StrutturaDaStampare(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO).Count > 0 Then
+                    If struttureDaStampare.StrutturaDaStampare.ContainsKey(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE) AndAlso struttureDaStampare.StrutturaDaStampare(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE).Count > 0 Then
                         Dim status As New frmStatus
                         status.AnnullaAbilitato = False
                         ' A fixed file name is used, so the old file is deleted first. Otherwise a
@@ -96,7 +96,7 @@ Partial Public Class frmTermolog
                         ' combined report.
                         elenco.RetrieveFromDB(TERMOLOG.Archivi.ClGlobal.File_DB, TERMOLOG.Archivi.Elementi.clCollezionePontiTermici.E_ORDINA_PONTI.naturale, "", False, False, False)
 
-                        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(nomeFile, False, struttureDaStampare.StrutturaDaStampare(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO), status, elenco)
+                        TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(nomeFile, False, struttureDaStampare.StrutturaDaStampare(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE), status, elenco)
                         status.Dispose()
                     End If
                 End If
