@@ -214,7 +214,7 @@ Partial Public Class ctrConfrontaIntervento
                         cmbTipo.Items.Add(CreaItem(ctrConfrontaIntervento.E_CMBTIPO.Cassonetto))
                         cmbTipo.Items.Add(CreaItem(ctrConfrontaIntervento.E_CMBTIPO.Soffitto))
                     End If
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.SERRAMENTO
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
 
                     cmbTipo.Items.Add(CreaItem(ctrConfrontaIntervento.E_CMBTIPO.Serramento))
 

@@ -85,9 +85,9 @@ Partial Public Class ctrConfrontaIntervento
                 cmbEstensione.SelectedIndex = Sostituzione.EstensioneIntervento
 
                 Select Case Sostituzione.EstensioneIntervento
-                    Case Sostituzione.E_AZIONE_INTERVENTO.TUTTE_LE_STRUTTURE
+                    Case Sostituzione.E_AZIONE_INTERVENTO.Tutto
                         chkTutteStrutture.Checked = True
-                    Case Sostituzione.E_AZIONE_INTERVENTO.PER_GRUPPI_DI_ORIENTAMENTO
+                    Case Sostituzione.E_AZIONE_INTERVENTO.Esposizione
                         chkPerOrientamento.Checked = True
                 End Select
                 ' Thermal bridges and PPNerr cannot be extended by orientation. This also clears a

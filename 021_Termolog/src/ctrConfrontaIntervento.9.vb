@@ -245,9 +245,9 @@ Partial Public Class ctrConfrontaIntervento
                 oppa.DisperdeVerso = ListaDisperdeVerso.Item(indice)
                 Select Case Strutture_SimulaCmbTipo()
                     Case E_CMBTIPO.Parete
-                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Verticale
+                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                     Case E_CMBTIPO.Copertura
-                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Orizzontale
+                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                     Case E_CMBTIPO.Porta
                         oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Porte
                     Case E_CMBTIPO.Pavimento
@@ -304,10 +304,10 @@ Partial Public Class ctrConfrontaIntervento
         Dim str As New TERMOLOG.Archivi.ULimiteStruttura(ClGlobal.folderTemp)
         Select Case Strutture_SimulaCmbTipo()
             Case E_CMBTIPO.Parete
-                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Verticale
+                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                 str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structParete
             Case E_CMBTIPO.Copertura
-                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Orizzontale
+                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                 str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structCopertura
             Case E_CMBTIPO.Porta
                 oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Porte
@@ -329,7 +329,7 @@ Partial Public Class ctrConfrontaIntervento
         str.E_UnaStruttura_Relazione(ClGlobal.prog, D, "Detrazioni superbonus")
         ' The limit comes from the tax-incentive table for heating instead of the legal limit used
         ' by btnLimiteNormativa.
-        oppa.U = str.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+        oppa.U = str.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         oppa.Capacita = CDbl(ListaCPrima.Item(cmbPrima.SelectedIndex))
         oppa.Yie = oppa.U / 2
         oppa.Nome = cmbPrima.SelectedItem.Text & " (U=" & oppa.U.ToString("0.00") & ")"
@@ -370,7 +370,7 @@ Partial Public Class ctrConfrontaIntervento
 
         ' The limit is a Double, but MiglioraFinestra takes it as Single, so it is narrowed when
         ' passed.
-        Dim udetr As Double = str.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Riscaldamento)
+        Dim udetr As Double = str.CalcolaULimite_Struttura(ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
         Dim PercorsoConrfontaFinestre As String = Programma.Get_PercorsoStruttureConfronta()
 
         For indice = 0 To cmbPrima.Items.Count - 1

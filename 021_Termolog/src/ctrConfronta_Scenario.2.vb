@@ -275,7 +275,7 @@ Partial Public Class ctrConfronta_Scenario
 
                 PannelloSolareToolStripMenuItem.PerformClick()
 
-            Case Archivi.Certificazione.Scenario.E_TIPO_REN.Altro
+            Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
 
         End Select
 

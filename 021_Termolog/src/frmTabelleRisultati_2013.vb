@@ -376,29 +376,29 @@ Public Class frmTabelleRisultati_2013
 
 
             Case E_COSA.Involucro_H
-                Involucro = New clGriglia_Involucro(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                Involucro = New clGriglia_Involucro(clDati.E_SINGOLO_SERVIZIO.H, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 Involucro.MostraNascondiLegenda(True)
                 gCrea = Involucro
             Case E_COSA.Involucro_C
-                Involucro = New clGriglia_Involucro(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                Involucro = New clGriglia_Involucro(clDati.E_SINGOLO_SERVIZIO.C, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 Involucro.MostraNascondiLegenda(True)
                 gCrea = Involucro
             Case E_COSA.Involucro_W
-                Involucro = New clGriglia_Involucro(clDati.E_SINGOLO_SERVIZIO.ACS, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                Involucro = New clGriglia_Involucro(clDati.E_SINGOLO_SERVIZIO.W, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 Involucro.MostraNascondiLegenda(True)
                 gCrea = Involucro
 
 
             Case E_COSA.Sottosistemi_H
-                Impianto = New clGriglia_Impianto(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                Impianto = New clGriglia_Impianto(clDati.E_SINGOLO_SERVIZIO.H, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 Impianto.MostraNascondiLegenda(True)
                 gCrea = Impianto
             Case E_COSA.Sottosistemi_C
-                Impianto = New clGriglia_Impianto(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                Impianto = New clGriglia_Impianto(clDati.E_SINGOLO_SERVIZIO.C, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 Impianto.MostraNascondiLegenda(True)
                 gCrea = Impianto
             Case E_COSA.Sottosistemi_W
-                Impianto = New clGriglia_Impianto(clDati.E_SINGOLO_SERVIZIO.ACS, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                Impianto = New clGriglia_Impianto(clDati.E_SINGOLO_SERVIZIO.W, Edificio, progettoCorrente, folderTemp, GetGrid(), Me.StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 Impianto.MostraNascondiLegenda(True)
                 gCrea = Impianto
             Case E_COSA.Generazione
@@ -887,7 +887,7 @@ Public Class frmTabelleRisultati_2013
                 Dim stampaInvolucro As clStampa_Involucro_sf = Nothing
                 ' Single reports pass no grid, whereas RelazioneDettagliDelCalcolo passes a hidden
                 ' GridControl.
-                stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.H, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
                 Select Case Me.cmbUm.SelectedIndex
                     Case 0
@@ -900,7 +900,7 @@ Public Class frmTabelleRisultati_2013
                 cosaStampo = "Involucro H"
             Case E_COSA.Involucro_C
                 Dim stampaInvolucro As clStampa_Involucro_sf = Nothing
-                stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.C, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
                 Select Case Me.cmbUm.SelectedIndex
                     Case 0
@@ -913,7 +913,7 @@ Public Class frmTabelleRisultati_2013
                 cosaStampo = "Involucro C"
             Case E_COSA.Involucro_W
                 Dim stampaInvolucro As clStampa_Involucro_sf = Nothing
-                stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.ACS, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.W, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
                 Select Case Me.cmbUm.SelectedIndex
                     Case 0
@@ -926,7 +926,7 @@ Public Class frmTabelleRisultati_2013
                 cosaStampo = "Involucro W"
             Case E_COSA.Sottosistemi_H
                 Dim stampaImpianto As clStampa_Impianto_sf = Nothing
-                stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.H, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
                 Select Case Me.cmbUm.SelectedIndex
                     Case 0
@@ -940,7 +940,7 @@ Public Class frmTabelleRisultati_2013
                 cosaStampo = "Sottosistemi H"
             Case E_COSA.Sottosistemi_W
                 Dim stampaImpianto As clStampa_Impianto_sf = Nothing
-                stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.ACS, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.W, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
                 Select Case Me.cmbUm.SelectedIndex
                     Case 0
@@ -954,7 +954,7 @@ Public Class frmTabelleRisultati_2013
                 cosaStampo = "Sottosistemi W"
             Case E_COSA.Sottosistemi_C
                 Dim stampaImpianto As clStampa_Impianto_sf = Nothing
-                stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+                stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.C, Edificio, progettoCorrente, folderTemp, Nothing, StepProgress.Progress, MostraOrario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
                 Select Case Me.cmbUm.SelectedIndex
                     Case 0
@@ -1082,7 +1082,7 @@ Public Class frmTabelleRisultati_2013
             ' variable can hold each envelope wrapper in turn.
             Dim stampaInvolucro As Object = Nothing
             nomefilecopertina = ""
-            stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+            stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.H, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
             Select Case cmbUm_SelectedIndex
                 Case 0
@@ -1102,7 +1102,7 @@ Public Class frmTabelleRisultati_2013
 
             nomefilecopertina = ""
 
-            stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+            stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.C, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
             Select Case cmbUm_SelectedIndex
                 Case 0
@@ -1119,7 +1119,7 @@ Public Class frmTabelleRisultati_2013
             End If
 
             nomefilecopertina = ""
-            stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.ACS, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
+            stampaInvolucro = New clStampa_Involucro_sf(clDati.E_SINGOLO_SERVIZIO.W, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
             Select Case cmbUm_SelectedIndex
                 Case 0
@@ -1140,7 +1140,7 @@ Public Class frmTabelleRisultati_2013
             nomefilecopertina = ""
             Dim stampaImpianto As Object = Nothing
 
-            stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.Riscaldamento, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, orario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+            stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.H, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, orario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
             Select Case cmbUm_SelectedIndex
                 Case 0
@@ -1157,7 +1157,7 @@ Public Class frmTabelleRisultati_2013
             End If
             nomefilecopertina = ""
 
-            stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.Raffrescamento, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, orario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+            stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.C, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, orario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
             Select Case cmbUm_SelectedIndex
                 Case 0
@@ -1175,7 +1175,7 @@ Public Class frmTabelleRisultati_2013
 
 
             nomefilecopertina = ""
-            stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.ACS, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, orario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
+            stampaImpianto = New clStampa_Impianto_sf(clDati.E_SINGOLO_SERVIZIO.W, clGlobal.edificio, clGlobal.prog, clGlobal.folderTemp, gController, progress, orario, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
 
             Select Case cmbUm_SelectedIndex
                 Case 0

@@ -369,7 +369,7 @@ Partial Public Class ctrDetrazioni
                                             If ge.cmbTipoGeneratore = 1 Then
                                                 solowebasto = True
                                             End If
-                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Gas_CombustibileFossile
+                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                             Dim ge = CType(cc.generatori_XML(ig), clGeneratore_Gas_CombustibileFossile)
                                             If cc.bool31 Then
                                                 If ge.Combustibile.ToLower = "metano" OrElse ge.Combustibile.ToLower = "gasolio" Then

@@ -523,7 +523,7 @@ Partial Public Class Attestato
                                     d4 = generatori(idx_G).Pn(False, False)
                                     EnElRinnovabiliBio.Add(d4)
 
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomasse_Solide, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogenerazione_Trigenerazione
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                                     '26/05/2021 -. CODICE AGGIUNTO
                                     If DettagliImpianto.CentraliTermiche.Find(CT.GUID).generatori_CALCOLO(idx_G).outH.Qos_POMPE_Primario_Stagionale_ren <> 0 OrElse DettagliImpianto.CentraliTermiche.Find(CT.GUID).generatori_CALCOLO(idx_G).outW.Qos_POMPE_Primario_Stagionale_ren <> 0 Then
 

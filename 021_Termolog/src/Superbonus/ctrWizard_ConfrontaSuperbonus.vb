@@ -415,7 +415,7 @@ Public Class ctrWizard_ConfrontaSuperbonus
         Dim sc_m As New Archivi.Certificazione.Scenario(ClGlobal.edificio.GUID, ClGlobal.folderTemp)
         With sc_m
             .Descrizione = Archivi.My.Resources.Resources.Intervento_sui_serramenti
-            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.SERRAMENTI
+            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
             .ScenarioScelto192_IncludiAPE90 = True
             If WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.F) OrElse WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.G) Then scenari.Add(sc_m)
         End With
@@ -423,7 +423,7 @@ Public Class ctrWizard_ConfrontaSuperbonus
         Dim sc_p As New Archivi.Certificazione.Scenario(ClGlobal.edificio.GUID, ClGlobal.folderTemp)
         With sc_p
             .Descrizione = "Intervento sull'impianto"
-            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.IMPIANTI
+            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
             .ScenarioScelto192_IncludiAPE90 = True
             If WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.H) Then scenari.Add(sc_p)
         End With

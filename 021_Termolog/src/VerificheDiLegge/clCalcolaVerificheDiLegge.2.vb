@@ -413,7 +413,7 @@ Namespace VerificheDiLegge
             Dim nomeDB As String = ClGlobal.File_DB
             Dim ponti As Dictionary(Of Integer, PonteTermico) = clCollezionePontiTermici.ElencoElementi(nomeDB, Nothing, False)
             If ponti Is Nothing Then Return toReturn
-            Dim certificazione = If(InteroEdificio, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.RISL, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.RISE)
+            Dim certificazione = If(InteroEdificio, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI)
             Dim guid As String = If(InteroEdificio, Edificio.GUID, GUID_Certificazione)
             For Each id In ponti.Keys
                 If Not clCollezionePontiTermici.PonteUtilizzato(id, certificazione, guid, True, nomeDB) Then Continue For
@@ -530,7 +530,7 @@ Namespace VerificheDiLegge
             On Error Resume Next
             Dim toReturn As New List(Of clElementoVerificato)
             If v Is Nothing Then Return toReturn
-            Dim primoLivello As Boolean = ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NEW_EDIFICI OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_COMPLETA
+            Dim primoLivello As Boolean = ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
             Dim manutenzione As Boolean = Not primoLivello
             Dim gruppi As New List(Of Tuple(Of List(Of clElementoVerifica_U), Double)) From {
                 Tuple.Create(v.VerificaU_Strutture_Verticali_Opache, LIMITE_Legge90_Piemonte_U_Opache(primoLivello, manutenzione)),
@@ -557,7 +557,7 @@ Namespace VerificheDiLegge
             On Error Resume Next
             Dim toReturn As New List(Of clElementoVerificato)
             If v Is Nothing OrElse v.VerificaU_Copertura_ZNR Is Nothing Then Return toReturn
-            Dim primoLivello As Boolean = ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NEW_EDIFICI OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.RISTRUTTURAZIONE_COMPLETA
+            Dim primoLivello As Boolean = ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione OrElse ProgettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello
             For Each s In v.VerificaU_Copertura_ZNR
                 Dim verifica = ElementoU(s)
                 verifica.Limite = LIMITE_Legge90_Piemonte_U_Copertura(primoLivello, Not primoLivello)
