@@ -243,19 +243,19 @@ Partial Public Class clStampaAsseverazione
         ' If the indicator is none of the three values, the class stays empty and merges as an
         ' empty field.
         Select Case outputProg.Certificazione_Legge90.Indicatore_Fabbricato_Inverno
-            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alta
+            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                 ClasseInvolucroInvernoStringa = "Alta"
-            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Media
+            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                 ClasseInvolucroInvernoStringa = "Media"
-            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Bassa
+            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                 ClasseInvolucroInvernoStringa = "Bassa"
         End Select
         Select Case outputProg.Certificazione_Legge90.Indicatore_Fabbricato_Estate
-            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alta
+            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                 ClasseInvolucroEstateStringa = "Alta"
-            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Media
+            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                 ClasseInvolucroEstateStringa = "Media"
-            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Bassa
+            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                 ClasseInvolucroEstateStringa = "Bassa"
         End Select
 

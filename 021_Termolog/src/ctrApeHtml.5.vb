@@ -261,7 +261,7 @@ Partial Public Class ctrApeHtml
 
                     Dim contatoreMat As Integer = 0
                     For k As Integer = 0 To tempOpaca.Materiali.Count - 1
-                        If tempOpaca.Materiali(k).Tipo <> Archivi.Elementi.Materiale.E_TIPO_MATERIALE.CameraAria Then
+                        If tempOpaca.Materiali(k).Tipo <> Archivi.Elementi.Materiale.E_TIPO_MATERIALE.INTERCAPEDINE Then
                             ' Air cavities never count, and resistance is rounded to four
                             ' decimals, so a layer with R 0.00004 counts as zero. A structure
                             ' left with no counted layer is reported.

@@ -258,10 +258,10 @@ Partial Public Class Attestato
     Private Shared Function APE2015_ConvertiClassi(classe As TERMOLOG.Archivi.clCertificazione_Immagini_Legge90.E_CLASSE) As APE2015.typeClasseEnergeticaClasseEnergetica
         On Error Resume Next
         Select Case classe
-            Case clCertificazione_Immagini_Legge90.E_CLASSE.A_Piu_Piu_Piu : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A1
-            Case clCertificazione_Immagini_Legge90.E_CLASSE.A_Piu_Piu : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A2
-            Case clCertificazione_Immagini_Legge90.E_CLASSE.A_Piu : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A3
-            Case clCertificazione_Immagini_Legge90.E_CLASSE.A : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A4
+            Case clCertificazione_Immagini_Legge90.E_CLASSE.A4 : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A1
+            Case clCertificazione_Immagini_Legge90.E_CLASSE.A3 : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A2
+            Case clCertificazione_Immagini_Legge90.E_CLASSE.A2 : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A3
+            Case clCertificazione_Immagini_Legge90.E_CLASSE.A1 : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.A4
             Case clCertificazione_Immagini_Legge90.E_CLASSE.B : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.B
             Case clCertificazione_Immagini_Legge90.E_CLASSE.C : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.C
             Case clCertificazione_Immagini_Legge90.E_CLASSE.D : APE2015_ConvertiClassi = APE2015.typeClasseEnergeticaClasseEnergetica.D

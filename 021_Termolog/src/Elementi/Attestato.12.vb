@@ -439,13 +439,13 @@ Partial Public Class Attestato
 
                     Select Case risultati_2013.Certificazione_Legge90.Indicatore_Fabbricato_Inverno
 
-                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.ALTA
+                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                             img = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_ALTA()
 
-                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.MEDIA
+                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                             img = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_MEDIA()
 
-                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.BASSA
+                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                             img = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_BASSA()
 
                     End Select
@@ -495,13 +495,13 @@ Partial Public Class Attestato
 
                     Select Case risultati_2013.Certificazione_Legge90.Indicatore_Fabbricato_Estate
 
-                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.ALTA
+                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                             img = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_ALTA
 
-                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.MEDIA
+                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                             img = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_MEDIA
 
-                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.BASSA
+                        Case Archivi.clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                             img = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_BASSA
 
                     End Select

@@ -1334,13 +1334,13 @@ Partial Public Class Attestato
 
 
                         Select Case CType(risultati_2013, clCertificazione_OUTPUT).Certificazione_Legge90.Indicatore_Fabbricato_Inverno
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_ALTA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                                 sFile = INPUT_nomefileImmagine_Qualita_ALTA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_MEDIA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                                 sFile = INPUT_nomefileImmagine_Qualita_MEDIA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_BASSA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                                 sFile = INPUT_nomefileImmagine_Qualita_BASSA()
                             Case Else
 
@@ -1385,13 +1385,13 @@ Partial Public Class Attestato
                         Dim sFileTemp As String = ""
 
                         Select Case CType(risultati_2013, clCertificazione_OUTPUT).Certificazione_Legge90.Indicatore_Fabbricato_Estate
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_ALTA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                                 sFile = INPUT_nomefileImmagine_Qualita_ALTA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_MEDIA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                                 sFile = INPUT_nomefileImmagine_Qualita_MEDIA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_BASSA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                                 sFile = INPUT_nomefileImmagine_Qualita_BASSA()
                             Case Else
                                 'nada altrimenti rimane l'immagine segnaposto stampata dal template

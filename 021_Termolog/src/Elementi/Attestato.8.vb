@@ -400,11 +400,11 @@ Partial Public Class Attestato
                             ' path empty, so the copy fails and no image is inserted.
                             Select Case risultati_2013.Certificazione_Legge90.Indicatore_Fabbricato_Inverno
 
-                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.MIGLIORAMENTO
+                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                                     immaginePROGETTO_INVERNO_Destinazione = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_ALTA()
-                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.NESSUNO
+                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                                     immaginePROGETTO_INVERNO_Destinazione = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_MEDIA()
-                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.PEGGIORAMENTO
+                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                                     immaginePROGETTO_INVERNO_Destinazione = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_BASSA()
 
                             End Select
@@ -457,11 +457,11 @@ Partial Public Class Attestato
                             img = Nothing
                         Else
                             Select Case risultati_2013.Certificazione_Legge90.Indicatore_Fabbricato_Estate
-                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.MIGLIORAMENTO
+                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                                     immaginePROGETTO_ESTATE_Destinazione = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_ALTA()
-                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.NESSUNO
+                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                                     immaginePROGETTO_ESTATE_Destinazione = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_MEDIA()
-                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.PEGGIORAMENTO
+                                Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                                     immaginePROGETTO_ESTATE_Destinazione = clCertificazione_Immagini_Legge90_NormativaNaevlarix.INPUT_nomefileImmagine_Qualita_BASSA()
 
                             End Select
