@@ -68,7 +68,7 @@ Partial Public Class SACECertificato2016
                     For nz = 0 To prg.IstanzaProprieta.gb_numZone - 1
                         ' gb_Zone is read at nz + 1, so it is indexed from 1 while gb_numZone
                         ' counts the zones.
-                        Zona.readFromDB(cnn, prg.IstanzaProprieta.gb_Zone(nz + 1).id)
+                        Zona.readFromDB(cnn, prg.IstanzaProprieta.gb_Zone(nz + 1).id, True, False)
                         For Each r In Zona.Get_Ramificazioni_H_Attive_Di_Un_SI_H(cen.GUID_SI_H)
                             ramp = r
                             Exit For
@@ -126,7 +126,7 @@ Partial Public Class SACECertificato2016
 
                     .IndiceEmissioneCO2 = risultati.CO2_Generatori_H_2014
                     .IndiceEmissioneCO2Specified = True
-                    .IDSistemaDiEmissione = function_Emissione_Invernale(ramp)
+                    .IDSistemaDiEmissione = function_Emissione_Invernale(ramp, "")
                     .IDSistemaDiDistribuzione = IDSistemaDiDistribuzioneInvernale
                     .AltroSistemaDiDistribuzione = AltroSistemaDiDistribuzioneInvernale
                     .IDSistemaDiRegolazione = function_Regolazione_Invernale(ramp)
@@ -147,7 +147,7 @@ Partial Public Class SACECertificato2016
                     ' back to a number using the current culture. The net effect is rounding to
                     ' two decimals, so 1234.567 becomes 1234.57. Format and the conversion must
                     ' agree on separators, so both rely on the same culture.
-                    .EnergiaTermicaUtile = Format(CalcolaQgnoutH(cen, ngen), "#,##0.00")
+                    .EnergiaTermicaUtile = Format(CalcolaQgnoutH(cen, ngen, False), "#,##0.00")
                     .EnergiaTermicaUtileSpecified = True
                     ' energiaUtileicevutoEdificio takes the rounded value, not the raw
                     ' CalcolaQgnoutH result.
@@ -168,7 +168,7 @@ Partial Public Class SACECertificato2016
                             Dim phvClasse13 As Archivi.Solare.clSolarePhv = Nothing
                             Dim ferPhv As Single
 
-                            Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, , ferPhv, pFV, phvClasse13)
+                            Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, 0, ferPhv, pFV, phvClasse13)
 
                             For Each unita In DettagliImpianto.UnitàImmobiliari
                                 If Not intero And unita.GUID <> ui.GUID Then Continue For
@@ -202,7 +202,7 @@ Partial Public Class SACECertificato2016
                     ' initial 0. Every EnergiaTermicaUtile computed below as a product with it is
                     ' therefore non-zero only if VettoreEnergetico sets it, so this call must stay
                     ' ahead of those products.
-                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, , , cen, pompeElettricheSTAGIONALIPerOutput, forzaHW)
+                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, 0, False, cen, pompeElettricheSTAGIONALIPerOutput, forzaHW)
                     ' ReDim Preserve to Count + 1 - 1 sets the upper bound to the old Count, so
                     ' the array grows by exactly one slot, and that slot starts as Nothing. Every
                     ' later append writes at index Count - 1 and uses that index as its
@@ -256,7 +256,7 @@ Partial Public Class SACECertificato2016
                                 Dim phtClasse13 As Archivi.Solare.clSolare = Nothing
                                 Dim ferSolare As Single
                                 '31 gennaio 2014 ATTENZIONE DISCORDANZA SPIRITO CONSENTENDochiede l'acs anche in riscaldamento!!!!
-                                Call RecuperaDatiPannelloSolareTermico_2013(prg, ed, foldertemp, cen.GUID_SI_H, "", , ferSolare, ST, phtClasse13)
+                                Call RecuperaDatiPannelloSolareTermico_2013(prg, ed, foldertemp, cen.GUID_SI_H, "", 0, ferSolare, ST, phtClasse13)
 
                                 ' This branch looks up panels by the SI_H GUID only and adds the
                                 ' entry only when the panel serves heating (boolServoH). The
@@ -386,7 +386,7 @@ Partial Public Class SACECertificato2016
 
                     .CodiceImpianto = cen.generatori_XML(ngen).CodiceCatastoRegionaleImpiantiTermici
 
-                    .EnergiaTermicaUtile = Format(CalcolaQgnoutW(cen, ngen), "#,##0.00")
+                    .EnergiaTermicaUtile = Format(CalcolaQgnoutW(cen, ngen, False), "#,##0.00")
                     .EnergiaTermicaUtileSpecified = True
                     energiaUtileicevutoEdificio = .EnergiaTermicaUtile
 
@@ -404,7 +404,7 @@ Partial Public Class SACECertificato2016
                         Dim phvClasse13 As Archivi.Solare.clSolarePhv = Nothing
                         Dim ferPhv As Single
 
-                        Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, , ferPhv, pFV, phvClasse13)
+                        Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, 0, ferPhv, pFV, phvClasse13)
 
                         For Each unita In DettagliImpianto.UnitàImmobiliari
                             If Not intero And unita.GUID <> ui.GUID Then Continue For
@@ -427,7 +427,7 @@ Partial Public Class SACECertificato2016
                         End If
                     End If
 
-                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, , , cen, pompeElettricheSTAGIONALIPerOutput, forzaHW)
+                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, 0, False, cen, pompeElettricheSTAGIONALIPerOutput, forzaHW)
                     ReDim Preserve sisteimp.FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count + 1 - 1)
                     For i = 0 To .FontiEnergeticheUtilizzate.Count - 1
                         If i = 0 Then Continue For 'Solo per emettitore portare la ripartizione del fabbisogno ACS e Riscaldamento
@@ -467,7 +467,7 @@ Partial Public Class SACECertificato2016
                                 Dim ferSolare As Single
                                 ' Panels are looked up by the SI_W GUID only, and the entry
                                 ' requires boolServoW. The energy is Q_sol_out_W_TOTALE alone.
-                                Call RecuperaDatiPannelloSolareTermico_2013(prg, ed, foldertemp, "", cen.GUID_SI_W, , ferSolare, ST, phtClasse13)
+                                Call RecuperaDatiPannelloSolareTermico_2013(prg, ed, foldertemp, "", cen.GUID_SI_W, 0, ferSolare, ST, phtClasse13)
 
                                 If Not IsNothing(phtClasse13) AndAlso ST.boolServoW Then
                                     ReDim Preserve sisteimp.FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count + 1 - 1)
@@ -584,11 +584,11 @@ Partial Public Class SACECertificato2016
                     ' default. Every other generator reports heating values.
                     If cen.generatori_XML(ngen).Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W AndAlso forzaHW Then
 
-                        .EnergiaTermicaUtile = Format(CalcolaQgnoutW(cen, ngen), "#,##0.00")
-                        energiaScambioPrimaFonte = CalcolaQgnIn_EL_W(cen, ngen, , cen.generatori_XML(ngen).PompaElettrica)
+                        .EnergiaTermicaUtile = Format(CalcolaQgnoutW(cen, ngen, False), "#,##0.00")
+                        energiaScambioPrimaFonte = CalcolaQgnIn_EL_W(cen, ngen, False, cen.generatori_XML(ngen).PompaElettrica)
                         fer = CalcolaQgnINelTot(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W)
                     Else
-                        .EnergiaTermicaUtile = Format(CalcolaQgnoutH(cen, ngen), "#,##0.00")
+                        .EnergiaTermicaUtile = Format(CalcolaQgnoutH(cen, ngen, False), "#,##0.00")
                         energiaScambioPrimaFonte = CalcolaQgnIn_EL_H(cen, ngen, False, cen.generatori_XML(ngen).PompaElettrica)
                         fer = CalcolaQgnINelTot(servizioCentraleTermica)
 
@@ -607,7 +607,7 @@ Partial Public Class SACECertificato2016
                         Dim phvClasse13 As Archivi.Solare.clSolarePhv = Nothing
                         Dim ferPhv As Single
 
-                        Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, , ferPhv, pFV, phvClasse13)
+                        Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, 0, ferPhv, pFV, phvClasse13)
 
                         For Each unita In DettagliImpianto.UnitàImmobiliari
                             If Not intero And unita.GUID <> ui.GUID Then Continue For
@@ -631,7 +631,7 @@ Partial Public Class SACECertificato2016
                         percuo = Qel_CopertoDaPhv_HW * (energiaScambioPrimaFonte / fer)
 
                     End If
-                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, , , cen, percuo, forzaHW)
+                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, 0, False, cen, percuo, forzaHW)
 
                     ReDim Preserve sisteimp.FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count + 1 - 1)
 
@@ -679,7 +679,7 @@ Partial Public Class SACECertificato2016
                                 ' Panels are looked up with both the SI_H and SI_W GUIDs. The
                                 ' entry is added without checking which service the panel serves,
                                 ' and its energy is heating output plus hot-water output.
-                                Call RecuperaDatiPannelloSolareTermico_2013(prg, ed, foldertemp, cen.GUID_SI_H, cen.GUID_SI_W, , ferSolare, ST, phtClasse13)
+                                Call RecuperaDatiPannelloSolareTermico_2013(prg, ed, foldertemp, cen.GUID_SI_H, cen.GUID_SI_W, 0, ferSolare, ST, phtClasse13)
                                 If Not IsNothing(phtClasse13) Then
                                     ReDim Preserve sisteimp.FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count + 1 - 1)
                                     .FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count - 1) = New Cert2016CertificatoSistemaEdificioImpiantoFontiEnergeticheUtilizzate()
@@ -766,7 +766,7 @@ Partial Public Class SACECertificato2016
                     For nz = 0 To prg.IstanzaProprieta.gb_numZone - 1
                         ' This is the same first-branch search as in heating, using the SI_C GUID
                         ' and the cooling branches.
-                        Zona.readFromDB(cnn, prg.IstanzaProprieta.gb_Zone(nz + 1).id)
+                        Zona.readFromDB(cnn, prg.IstanzaProprieta.gb_Zone(nz + 1).id, True, False)
                         For Each r In Zona.Get_Ramificazioni_C_Attive_Di_Un_SI_C(cen.GUID_SI_C)
                             ramp = r
                             Exit For
@@ -824,7 +824,7 @@ Partial Public Class SACECertificato2016
 
                     .CodiceImpianto = cen.generatori_XML(ngen).CodiceCatastoRegionaleImpiantiTermici
 
-                    .EnergiaTermicaUtile = Format(CalcolaQgnoutC(cen, ngen), "#,##0.00")
+                    .EnergiaTermicaUtile = Format(CalcolaQgnoutC(cen, ngen, False), "#,##0.00")
                     .EnergiaTermicaUtileSpecified = True
                     energiaUtileicevutoEdificio = .EnergiaTermicaUtile
 
@@ -838,7 +838,7 @@ Partial Public Class SACECertificato2016
                         Dim phvClasse13 As Archivi.Solare.clSolarePhv = Nothing
                         Dim ferPhv As Single
 
-                        Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, , ferPhv, pFV, phvClasse13)
+                        Call RecuperaDatiPannelloSolareFotovoltaico_2013(ed, foldertemp, risultati, 0, ferPhv, pFV, phvClasse13)
 
                         For Each unita In DettagliImpianto.UnitàImmobiliari
                             If Not intero And unita.GUID <> ui.GUID Then Continue For
@@ -855,7 +855,7 @@ Partial Public Class SACECertificato2016
                         totrectutilizzataPerDistribuzioneSolarePerOutput = Qel_CopertoDaPhv_C * (energiaScambioPrimaFonte / fer)
 
                     End If
-                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, , , cen, totrectutilizzataPerDistribuzioneSolarePerOutput, forzaHW)
+                    VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, 0, False, cen, totrectutilizzataPerDistribuzioneSolarePerOutput, forzaHW)
                     ReDim Preserve sisteimp.FontiEnergeticheUtilizzate(.FontiEnergeticheUtilizzate.Count + 1 - 1)
                     For i = 0 To .FontiEnergeticheUtilizzate.Count - 1
                         If i = 0 Then Continue For
