@@ -141,7 +141,7 @@ Public Class clWizard_ConfrontaSuperbonus
                     ' Only heat-losing opaque surfaces are counted. Windows, thermal bridges and
                     ' unheated spaces are skipped, as are surfaces facing heated zones, the same
                     ' zone or another unit.
-                    If strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
+                    If strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE AndAlso strutturaAttuale.Tipo <> Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
                         If strutturaAttuale.versoEnum <> E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO AndAlso strutturaAttuale.versoEnum <> E_VERSO.LOCALE_INTERNO_ALLA_ZONA AndAlso strutturaAttuale.versoEnum <> E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO Then
                             ' da considerare
                             AnalizzaDispersione(i, strutturaAttuale)
@@ -413,13 +413,13 @@ Public Class clWizard_ConfrontaSuperbonus
         precalc.GUID = Guid.NewGuid.ToString
         'codice
         Select Case precalc.Tipo
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                 precalc.Codice = "PAR"
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                 precalc.Codice = "PAV"
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                 precalc.Codice = "COP"
-            Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOLAIO
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOLAIO
                 precalc.Codice = "SOF"
             ' Any unlisted type gets the wall prefix.
             Case Else

@@ -443,7 +443,7 @@ Public Class ctrAnalisiVerifiche_Emilia
             CT = ClGlobal.edificio.CentraliTermiche.Find(elements(1))
             If elements.Count > 2 AndAlso Not CT Is Nothing Then
                 ' Generators are loaded on demand when the plant has not loaded them yet.
-                If CT.generatori_XML Is Nothing Then CT.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                If CT.generatori_XML Is Nothing Then CT.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                 gen = CT.generatori_XML.FindByGUID_XML(elements(2))
             End If
         End If
@@ -476,14 +476,14 @@ Public Class ctrAnalisiVerifiche_Emilia
             SetMessaggioEtaGn(1, infoOggetto)
             Exit Sub
         End If
-        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse
+        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
             gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 3.0# Then
                 SetMessaggioEtaGn(2, gen.NomeGeneratore)
                 Exit Sub
             End If
         End If
-        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore AndAlso
+        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE AndAlso
             gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 0.8 Then
                 SetMessaggioEtaGn(3, gen.NomeGeneratore)
@@ -533,14 +533,14 @@ Public Class ctrAnalisiVerifiche_Emilia
             SetMessaggioEtaGn(5, infoOggetto)
             Exit Sub
         End If
-        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore OrElse
+        If gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
             gen.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 3.0# Then
                 SetMessaggioEtaGn(6, gen.NomeGeneratore)
                 Exit Sub
             End If
         End If
-        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore AndAlso
+        If gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE AndAlso
             gen.categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CALDAIA_IBRIDA Then
             If verifica.Valore < 0.8 Then
                 SetMessaggioEtaGn(7, gen.NomeGeneratore)

@@ -287,18 +287,18 @@ Partial Public Class IG
             Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA
                 RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.VETRATA)
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.OPACA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case ss.TipoOpaca
-                    Case clProprietaProgetto.E_TIPO_OPACA.MURO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.MURO)
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PAVIMENTIO)
 
                     Case clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.SOFFITTO)
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PORTA
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PORTA)
 
                     Case clProprietaProgetto.E_TIPO_OPACA.COPERTURA
@@ -306,18 +306,18 @@ Partial Public Class IG
 
                 End Select
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case ss.TipoPrecalcolata
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.MURO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.MURO)
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PAVIMENTIO)
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.SOFFITTO)
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                         RaiseEvent ArchivioIG_Modifica(CStr(ss.id), SingoloElementoImpianto.E_TIPO.PORTA)
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
@@ -363,19 +363,19 @@ Partial Public Class IG
                 If dbl Then txtElemento.Tag = E_MODO.E_INSERT_FINESTRASUP Else txtElemento.Tag = E_MODO.E_INSERT_FINESTRA
 
             ' VETRATA is handled like OPACA: the code is KS and the mode is chosen by TipoOpaca.
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, clProprietaProgetto.E_TIPO_STRUTTURA.OPACA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 txtElemento.Name = String.Format(txtElemento.Name, "KS", "", "")
                 Select Case ss.TipoOpaca
-                    Case clProprietaProgetto.E_TIPO_OPACA.MURO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                         txtElemento.Tag = E_MODO.E_INSERT_MURO
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                         txtElemento.Tag = E_MODO.E_INSERT_PAVIMENTIO
 
                     Case clProprietaProgetto.E_TIPO_OPACA.SOFFITTO
                         txtElemento.Tag = E_MODO.E_INSERT_SOFFITTO
 
-                    Case clProprietaProgetto.E_TIPO_OPACA.PORTA
+                    Case clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         txtElemento.Tag = E_MODO.E_INSERT_PORTA
 
                     Case clProprietaProgetto.E_TIPO_OPACA.COPERTURA
@@ -384,20 +384,20 @@ Partial Public Class IG
                 End Select
 
 
-            Case clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA
+            Case clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 txtElemento.Name = String.Format(txtElemento.Name, "KZ", "", "")
 
                 Select Case ss.TipoPrecalcolata
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.MURO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                         txtElemento.Tag = E_MODO.E_INSERT_MURO
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTIO
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
                         txtElemento.Tag = E_MODO.E_INSERT_PAVIMENTIO
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
                         txtElemento.Tag = E_MODO.E_INSERT_SOFFITTO
 
-                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.PORTA
+                    Case clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                         txtElemento.Tag = E_MODO.E_INSERT_PORTA
 
                     Case clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
