@@ -329,5 +329,49 @@ Partial Public Class ClCENED_Plus_2_0
         t.Start()
     End Sub
 #End Region
+
+#Region "Destinazione d'uso e ambiente del motore"
+    ''' <summary>
+    ''' The engine's destinazioneUso code of a zone's classification: the inverse of the CENED+2.0
+    ''' importer's table (Importa_CENED2.settaClassificazione); where two codes give the same
+    ''' classification, the first.
+    ''' </summary>
+    Public Shared Function Zona_Classificazione(classificazione As Integer, subClassificazione As Integer) As Integer
+        Select Case classificazione
+            Case 0 : Return If(subClassificazione = 1, 3, 2)
+            Case 1 To 5 : Return classificazione + 4
+            Case 6 : Return If(subClassificazione = 3, 12, 11)
+            Case 7
+                Select Case subClassificazione
+                    Case 4 : Return 16
+                    Case 6 : Return 17
+                    Case Else : Return 15
+                End Select
+            Case 8 To 13 : Return classificazione + 10
+        End Select
+        Return 2
+    End Function
+
+    ''' <summary>
+    ''' The engine's tipoAmbiente code of a room: the code the CENED+2.0 importer
+    ''' (Importa_CENED2.settaAmbiente) turns into the room's list index for the zone's destinazioneUso.
+    ''' The importer gives 0 to codes its table lacks, so index 0 is the code just before the one
+    ''' of index 1 (its tables run in order); 0 when the use has no room table.
+    ''' </summary>
+    Public Shared Function Zona_ClassificazioneLocale(classificazione As Integer, subClassificazione As Integer, tipologiaAmbiente As Integer) As Integer
+        Dim destinazione As Integer = Zona_Classificazione(classificazione, subClassificazione)
+        Dim importatore As New CENED0_2.Importa_CENED2
+        If tipologiaAmbiente <> 0 Then
+            For codice As Integer = 1 To 99
+                If importatore.settaAmbiente(destinazione, codice) = tipologiaAmbiente Then Return codice
+            Next
+            Return 0
+        End If
+        For codice As Integer = 2 To 99
+            If importatore.settaAmbiente(destinazione, codice) = 1 Then Return codice - 1
+        Next
+        Return 0
+    End Function
+#End Region
 End Class
 End Namespace
