@@ -530,7 +530,7 @@ Partial Public Class frm_Progetta
     Private ascoltaEventoDisegnoCompletato As Boolean = False
 
 
-    Private versoDispDefault As Integer = -1
+    Friend versoDispDefault As Integer = -1
     Private srangeKm As New Specialized.StringCollection
     Private pPercorsi As New AutoCompleteStringCollection
     Private pMateriali2 As New AutoCompleteStringCollection

@@ -62,5 +62,12 @@ Namespace DevComponents.DotNetBar
         Public Property CornerTypeTopRight As eCornerType
         Public Property CornerTypeBottomLeft As eCornerType
         Public Property CornerTypeBottomRight As eCornerType
+
+        ''' <summary>Text colour and a background gradient from backColor to backColor2.</summary>
+        Public Sub New(ByVal textColor As System.Drawing.Color, ByVal backColor As System.Drawing.Color, ByVal backColor2 As System.Drawing.Color)
+            Me.TextColor = textColor
+            Me.BackColor = backColor
+            Me.BackColor2 = backColor2
+        End Sub
     End Class
 End Namespace

@@ -181,5 +181,11 @@ Namespace DevComponents.AdvTree
                 Return TryCast(MyBase.Parent, Node)
             End Get
         End Property
+
+        ' named by 021 (structure tree): edits one cell in place; the Windows Forms tree edits only the label (cell 0),
+        ' the other cells have no in-place editor in this stand-in
+        Public Overloads Sub BeginEdit(cellIndex As Integer)
+            If cellIndex = 0 Then BeginEdit()
+        End Sub
     End Class
 End Namespace
