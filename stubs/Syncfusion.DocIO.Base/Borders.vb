@@ -25,7 +25,21 @@ Namespace Syncfusion.DocIO.DLS
         End Property
 
         Public Function Clone() As Borders
-            Return New Borders With {.Top = Top.Clone(), .Bottom = Bottom.Clone(), .Left = Left.Clone(), .Right = Right.Clone()}
+            Return New Borders With {.Top = Top.Clone(), .Bottom = Bottom.Clone(), .Left = Left.Clone(), .Right = Right.Clone(), .Horizontal = Horizontal.Clone(), .Vertical = Vertical.Clone()}
         End Function
+
+        ''' <summary>The inner lines of a table (between rows, between columns).</summary>
+        Public Property Horizontal As New Border()
+        Public Property Vertical As New Border()
+
+        ''' <summary>Line width of the four outer borders.</summary>
+        Public Property LineWidth As Single
+            Get
+                Return Top.LineWidth
+            End Get
+            Set(value As Single)
+                Top.LineWidth = value : Bottom.LineWidth = value : Left.LineWidth = value : Right.LineWidth = value
+            End Set
+        End Property
     End Class
 End Namespace

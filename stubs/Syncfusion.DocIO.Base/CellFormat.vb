@@ -7,7 +7,9 @@ Namespace Syncfusion.DocIO.DLS
         Public Property VerticalAlignment As VerticalAlignment
 
         Public Function Clone() As CellFormat
-            Return New CellFormat With {.BackColor = BackColor, .Borders = Borders.Clone(), .Paddings = Paddings.Clone(), .VerticalAlignment = VerticalAlignment}
+            Return New CellFormat With {.BackColor = BackColor, .Borders = Borders.Clone(), .Paddings = Paddings.Clone(), .VerticalAlignment = VerticalAlignment, .TextWrap = TextWrap}
         End Function
+        ''' <summary>False: the cell's text stays on one line (noWrap).</summary>
+        Public Property TextWrap As Boolean = True
     End Class
 End Namespace

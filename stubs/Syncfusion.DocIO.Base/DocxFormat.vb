@@ -322,7 +322,17 @@ Namespace Syncfusion.DocIO.DLS
         End Function
 
         Private Shared Function WriteTable(t As WTable, doc As WordDocument) As W.Table
-            Dim xt As New W.Table(New W.TableProperties(New W.TableLayout With {.Type = W.TableLayoutValues.Fixed}))
+            Dim xt As New W.Table(New W.TableProperties(New W.TableLayout With {.Type = If(t.TableFormat.IsAutoResized, W.TableLayoutValues.Autofit, W.TableLayoutValues.Fixed)}))
+            Dim tblPr = xt.GetFirstChild(Of W.TableProperties)()
+            ' jc, tblInd and tblBorders go before tblLayout in the schema's order.
+            Dim tb = t.TableFormat.Borders
+            If tb.Top.BorderType <> BorderStyle.None OrElse tb.Horizontal.BorderType <> BorderStyle.None Then
+                tblPr.PrependChild(New W.TableBorders(BorderOf(Of W.TopBorder)(tb.Top), BorderOf(Of W.LeftBorder)(tb.Left), BorderOf(Of W.BottomBorder)(tb.Bottom), BorderOf(Of W.RightBorder)(tb.Right), BorderOf(Of W.InsideHorizontalBorder)(If(tb.Horizontal.BorderType = BorderStyle.None, tb.Top, tb.Horizontal)), BorderOf(Of W.InsideVerticalBorder)(If(tb.Vertical.BorderType = BorderStyle.None, tb.Top, tb.Vertical))))
+            End If
+            If t.IndentFromLeft <> 0 Then tblPr.PrependChild(New W.TableIndentation With {.Width = CInt(t.IndentFromLeft * 20), .Type = W.TableWidthUnitValues.Dxa})
+            If t.TableFormat.HorizontalAlignment <> RowAlignment.Left Then tblPr.PrependChild(New W.TableJustification With {.Val = If(t.TableFormat.HorizontalAlignment = RowAlignment.Center, W.TableRowAlignmentValues.Center, W.TableRowAlignmentValues.Right)})
+            ' The first row takes the table style's FirstRow look, under the cells' own formats.
+            Dim firstRowStyle = t.GetStyle().ConditionalFormattingStyles(ConditionalFormattingType.FirstRow)
             Dim tm = t.TableFormat.Paddings
             If tm.Left >= 0 OrElse tm.Right >= 0 Then
                 Dim dm As New W.TableCellMarginDefault()
@@ -341,11 +351,18 @@ Namespace Syncfusion.DocIO.DLS
             For Each r In t.Rows
                 Dim tr As New W.TableRow()
                 If r.Height > 0 Then tr.Append(New W.TableRowProperties(New W.TableRowHeight With {.Val = CUInt(r.Height * 20), .HeightType = If(r.HeightType = TableRowHeightType.Exactly, W.HeightRuleValues.Exact, W.HeightRuleValues.AtLeast)}))
-                For Each c In r.Cells
+                If r.IsHeader Then
+                    If tr.GetFirstChild(Of W.TableRowProperties)() Is Nothing Then tr.Append(New W.TableRowProperties())
+                    tr.GetFirstChild(Of W.TableRowProperties)().Append(New W.TableHeader())
+                End If
+                Dim styled = firstRowStyle IsNot Nothing AndAlso r Is t.Rows(0)
+                For Each c0 In r.Cells
+                    Dim c = If(styled, WithFirstRowStyle(c0, firstRowStyle), c0)
                     Dim tp As New W.TableCellProperties(New W.TableCellWidth With {.Width = CStr(CInt(c.Width * 20)), .Type = W.TableWidthUnitValues.Dxa})
                     Dim f = c.CellFormat
                     tp.Append(New W.TableCellBorders(BorderOf(Of W.TopBorder)(f.Borders.Top), BorderOf(Of W.LeftBorder)(f.Borders.Left), BorderOf(Of W.BottomBorder)(f.Borders.Bottom), BorderOf(Of W.RightBorder)(f.Borders.Right)))
                     If Not f.BackColor.IsEmpty Then tp.Append(New W.Shading With {.Val = W.ShadingPatternValues.Clear, .Color = "auto", .Fill = Hex(f.BackColor)})
+                    If Not f.TextWrap Then tp.Append(New W.NoWrap())
                     If f.Paddings.Right >= 0 OrElse f.Paddings.Left >= 0 Then
                         Dim m As New W.TableCellMargin()
                         If f.Paddings.Left >= 0 Then m.Append(New W.LeftMargin With {.Width = CStr(CInt(f.Paddings.Left * 20)), .Type = W.TableWidthUnitValues.Dxa})
@@ -362,6 +379,24 @@ Namespace Syncfusion.DocIO.DLS
                 xt.Append(tr)
             Next
             Return xt
+        End Function
+
+        ''' <summary>A copy of the cell with the conditional style's shading, alignment and text look where the cell sets none.</summary>
+        Private Shared Function WithFirstRowStyle(c As WTableCell, s As ConditionalFormattingStyle) As WTableCell
+            Dim k = CType(c.Clone(), WTableCell)
+            If k.CellFormat.BackColor.IsEmpty Then k.CellFormat.BackColor = s.CellProperties.BackColor
+            For Each p In k.ChildEntities.OfType(Of WParagraph)()
+                If p.ParagraphFormat.HorizontalAlignment = HorizontalAlignment.Left Then p.ParagraphFormat.HorizontalAlignment = s.ParagraphFormat.HorizontalAlignment
+                For Each it In p.Items
+                    Dim f = it.CharacterFormat
+                    If s.CharacterFormat.Bold Then f.Bold = True
+                    If s.CharacterFormat.Italic Then f.Italic = True
+                    If f.TextColor.IsEmpty Then f.TextColor = s.CharacterFormat.TextColor
+                    If f.FontName Is Nothing Then f.FontName = s.CharacterFormat.FontName
+                    If f.FontSize = 0 Then f.FontSize = s.CharacterFormat.FontSize
+                Next
+            Next
+            Return k
         End Function
 
         Private Shared Function BorderOf(Of T As {W.BorderType, New})(b As Border) As T

@@ -4,7 +4,7 @@ Namespace Syncfusion.DocIO.DLS
         Inherits IEntity
         ReadOnly Property Items As ParagraphItemCollection
         ReadOnly Property ParagraphFormat As WParagraphFormat
-        ReadOnly Property Text As String
+        Property Text As String
         Function AppendText(text As String) As IWTextRange
         Function AppendField(fieldName As String, fieldType As Syncfusion.DocIO.FieldType) As WField
         Function AppendBreak(breakType As BreakType) As Break

@@ -6,5 +6,8 @@ Namespace Syncfusion.DocIO.DLS
         Function AddRow(isCopyFormat As Boolean, autoPopulateCells As Boolean) As WTableRow
         ReadOnly Property TableFormat As RowFormat
         Function AddRow(isCopyFormat As Boolean) As WTableRow
+        Function AddRow() As WTableRow
+        Property IndentFromLeft As Single
+        Function GetStyle() As WTableStyle
     End Interface
 End Namespace

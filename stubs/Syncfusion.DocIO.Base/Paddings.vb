@@ -9,5 +9,15 @@ Namespace Syncfusion.DocIO.DLS
         Public Function Clone() As Paddings
             Return CType(MemberwiseClone(), Paddings)
         End Function
+
+        ''' <summary>The four margins at once (reads Left).</summary>
+        Public Property All As Single
+            Get
+                Return Left
+            End Get
+            Set(value As Single)
+                Left = value : Right = value : Top = value : Bottom = value
+            End Set
+        End Property
     End Class
 End Namespace

@@ -2,6 +2,7 @@
 Namespace Syncfusion.DocIO.DLS
     Public Class StyleCollection
         Inherits List(Of Style)
+        Implements IStyleCollection
 
         Public Function FindByName(name As String) As Style
             Return Me.FirstOrDefault(Function(s) String.Equals(s.Name, name, StringComparison.OrdinalIgnoreCase))
@@ -20,5 +21,17 @@ Namespace Syncfusion.DocIO.DLS
             End If
             Return s
         End Function
+
+        Private ReadOnly Property IStyleCollection_Count As Integer Implements IStyleCollection.Count
+            Get
+                Return Count
+            End Get
+        End Property
+
+        Private ReadOnly Property IStyleCollection_Item(index As Integer) As Style Implements IStyleCollection.Item
+            Get
+                Return Me(index)
+            End Get
+        End Property
     End Class
 End Namespace

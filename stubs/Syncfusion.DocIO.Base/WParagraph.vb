@@ -30,7 +30,7 @@ Namespace Syncfusion.DocIO.DLS
         End Property
 
         ''' <summary>The text of runs and field results, breaks as line feeds.</summary>
-        Public ReadOnly Property Text As String Implements IWParagraph.Text
+        Public Property Text As String Implements IWParagraph.Text
             Get
                 Dim sb As New System.Text.StringBuilder()
                 For Each it In Items
@@ -40,6 +40,11 @@ Namespace Syncfusion.DocIO.DLS
                 Next
                 Return sb.ToString()
             End Get
+            Set(value As String)
+                ' Setting it leaves one run with the text in place of the paragraph's items.
+                Items.Clear()
+                AppendText(value)
+            End Set
         End Property
 
         Public Function AppendText(text As String) As IWTextRange Implements IWParagraph.AppendText

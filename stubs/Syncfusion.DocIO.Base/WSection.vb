@@ -7,6 +7,7 @@ Namespace Syncfusion.DocIO.DLS
         Public Sub New()
             Body = New WTextBody() With {.Owner = Me}
             HeadersFooters.SetOwner(Me)
+            PageSetup.Section = Me
         End Sub
 
         Public Sub New(doc As WordDocument)
@@ -48,7 +49,7 @@ Namespace Syncfusion.DocIO.DLS
             Dim c = CType(MyBase.Clone(), WSection)
             c.Body = CType(Body.Clone(), WTextBody)
             c.Body.Owner = c
-            c.PageSetup = CType(New WPageSetup() With {.PageStartingNumber = PageSetup.PageStartingNumber, .RestartPageNumbering = PageSetup.RestartPageNumbering, .PageNumberStyle = PageSetup.PageNumberStyle, .RawSectionProperties = PageSetup.RawSectionProperties}, WPageSetup)
+            c.PageSetup = CType(New WPageSetup() With {.PageStartingNumber = PageSetup.PageStartingNumber, .RestartPageNumbering = PageSetup.RestartPageNumbering, .PageNumberStyle = PageSetup.PageNumberStyle, .RawSectionProperties = PageSetup.RawSectionProperties, .Section = c}, WPageSetup)
             c.HeadersFooters = New WHeadersFooters() With {.Header = CType(HeadersFooters.Header.Clone(), HeaderFooter), .Footer = CType(HeadersFooters.Footer.Clone(), HeaderFooter)}
             c.HeadersFooters.SetOwner(c)
             Return c

@@ -37,7 +37,7 @@ Namespace Syncfusion.DocIO.DLS
             Return r
         End Function
 
-        Public Function AddRow() As WTableRow
+        Public Function AddRow() As WTableRow Implements IWTable.AddRow
             Return AddRow(True, True)
         End Function
 
@@ -58,6 +58,17 @@ Namespace Syncfusion.DocIO.DLS
         ''' <summary>Adds a row at the end with as many cells as the last row (formats copied with isCopyFormat).</summary>
         Public Function AddRow(isCopyFormat As Boolean) As WTableRow Implements IWTable.AddRow
             Return AddRow(isCopyFormat, True)
+        End Function
+
+        ''' <summary>Indent of the table from the left margin, in points.</summary>
+        Public Property IndentFromLeft As Single Implements IWTable.IndentFromLeft
+
+        Private _style As WTableStyle
+
+        ''' <summary>The table's own style (its conditional styles), made on first use.</summary>
+        Public Function GetStyle() As WTableStyle Implements IWTable.GetStyle
+            If _style Is Nothing Then _style = New WTableStyle With {.Name = "Table Grid", .StyleId = "TableGrid"}
+            Return _style
         End Function
     End Class
 End Namespace

@@ -35,5 +35,8 @@ Namespace Syncfusion.DocIO.DLS
             Next
             Return r
         End Function
+
+        ''' <summary>A header row: repeated at the top of each page the table spans.</summary>
+        Public Property IsHeader As Boolean
     End Class
 End Namespace

@@ -1,0 +1,8 @@
+' Stand-in for Syncfusion.DocIO.DLS.RowAlignment: where a table stands between the margins.
+Namespace Syncfusion.DocIO.DLS
+    Public Enum RowAlignment
+        Left
+        Center
+        Right
+    End Enum
+End Namespace
