@@ -5,7 +5,7 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         ' the header the designer gives the navigator (its font); this stand-in draws no header row
         Public Class HeaderCollection
-            Public Property Font As System.Drawing.Font
+            Inherits NavigationHeader
         End Class
 
         Private ReadOnly _items As New ItemCollection(Me)
@@ -33,6 +33,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                 If _selected IsNot Nothing Then _selected.BackColor = ItemBackColor
                 _selected = value
                 If _selected IsNot Nothing Then _selected.BackColor = System.Drawing.SystemColors.Highlight
+                RaiseEvent SelectionChanged(Me, New SelectionStateChangedEventArgs())
             End Set
         End Property
 
@@ -58,6 +59,14 @@ Namespace Syncfusion.Windows.Forms.Tools
                 ' docked to the top, the last control added goes first: keep the list order
                 _owner.Controls.SetChildIndex(item, 0)
             End Sub
+        End Class
+
+        ' Raised when SelectedItem is set (by code or by a click on an item).
+        Public Event SelectionChanged(sender As TreeNavigator, e As SelectionStateChangedEventArgs)
+
+        ' the header's settings (the designer casts its HeaderCollection to this to set the font)
+        Public Class NavigationHeader
+            Public Property Font As System.Drawing.Font
         End Class
     End Class
 End Namespace

@@ -99,5 +99,25 @@ Namespace DevComponents.DotNetBar.Controls
         Public Sub UpdateTreeSize()
             RefreshItems()
         End Sub
+        ' The chosen node is about to change (Cancel keeps the one before) / has changed: raised on a change of SelectedIndex.
+        Public Event SelectionChanging As EventHandler(Of DevComponents.AdvTree.AdvTreeNodeCancelEventArgs)
+        Public Event SelectionChanged As EventHandler(Of DevComponents.AdvTree.AdvTreeNodeEventArgs)
+        Private _indicePrima As Integer = -1
+        Private _ripristino As Boolean
+
+        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+            If _ripristino Then Exit Sub
+            Dim a As New DevComponents.AdvTree.AdvTreeNodeCancelEventArgs(SelectedNode)
+            RaiseEvent SelectionChanging(Me, a)
+            If a.Cancel Then
+                _ripristino = True
+                SelectedIndex = _indicePrima
+                _ripristino = False
+                Exit Sub
+            End If
+            _indicePrima = SelectedIndex
+            MyBase.OnSelectedIndexChanged(e)
+            RaiseEvent SelectionChanged(Me, New DevComponents.AdvTree.AdvTreeNodeEventArgs(SelectedNode))
+        End Sub
     End Class
 End Namespace
