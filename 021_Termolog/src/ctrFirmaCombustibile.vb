@@ -74,7 +74,7 @@ Public Class ctrFirmaCombustibile
         If ChiamatoDaDiagnosi Then
             gridLetture(0, 5).Text = My.Resources.Consumo0 & " [" & pDiagnosi.Consumi.UMConsumo & "]"
         Else
-            gridLetture(0, 5).Text = My.Resources.Consumo0 & " [" & edificio.Consumi.UMConsumo & "]"
+            gridLetture(0, 5).Text = My.Resources.Consumo0 & " [" & ClGlobal.edificio.Consumi.UMConsumo & "]"
         End If
         gridLetture(0, 6).Text = My.Resources.Energia_kWh
         gridLetture(0, 7).Text = My.Resources.T_media & " [°C]"
@@ -82,7 +82,7 @@ Public Class ctrFirmaCombustibile
         If ChiamatoDaDiagnosi Then
             gridLetture(0, 9).Text = My.Resources.Consumo_medio_g & " [" & pDiagnosi.Consumi.UMConsumo & My.Resources._G
         Else
-            gridLetture(0, 9).Text = My.Resources.Consumo_medio_g & " [" & edificio.Consumi.UMConsumo & My.Resources._G
+            gridLetture(0, 9).Text = My.Resources.Consumo_medio_g & " [" & ClGlobal.edificio.Consumi.UMConsumo & My.Resources._G
         End If
         gridLetture(0, 10).Text = "POTENZA [kWh]"
         gridLetture(0, 11).Text = "Note"
@@ -262,9 +262,9 @@ Public Class ctrFirmaCombustibile
                 gridLetture(0, 6).Text = gridLetture(0, 6).Text & " [" & pDiagnosi.Consumi.UMConsumoEnergia & "]"
             End If
         Else
-            If Not edificio Is Nothing AndAlso Not edificio.Consumi Is Nothing Then
-                gridLetture(0, 5).Text = gridLetture(0, 5).Text & " [" & edificio.Consumi.UMConsumo & "]"
-                gridLetture(0, 6).Text = gridLetture(0, 6).Text & " [" & edificio.Consumi.UMConsumoEnergia & "]"
+            If Not ClGlobal.edificio Is Nothing AndAlso Not ClGlobal.edificio.Consumi Is Nothing Then
+                gridLetture(0, 5).Text = gridLetture(0, 5).Text & " [" & ClGlobal.edificio.Consumi.UMConsumo & "]"
+                gridLetture(0, 6).Text = gridLetture(0, 6).Text & " [" & ClGlobal.edificio.Consumi.UMConsumoEnergia & "]"
             End If
         End If
         gridLetture(0, 5).Text = gridLetture(0, 5).Text.ToUpper()
@@ -367,9 +367,9 @@ Public Class ctrFirmaCombustibile
                     End If
                 Else
                     If chkConoscoConsumoEnergia.Checked Then
-                        gridLetture(r, 5).CellValue = Format(gridLetture(r, 6).CellValue / edificio.Consumi.FattoreDiConversione, "0.00")
+                        gridLetture(r, 5).CellValue = Format(gridLetture(r, 6).CellValue / ClGlobal.edificio.Consumi.FattoreDiConversione, "0.00")
                     Else
-                        gridLetture(r, 6).CellValue = Format(gridLetture(r, 5).CellValue * edificio.Consumi.FattoreDiConversione, "0")
+                        gridLetture(r, 6).CellValue = Format(gridLetture(r, 5).CellValue * ClGlobal.edificio.Consumi.FattoreDiConversione, "0")
                     End If
                 End If
             End If
@@ -461,37 +461,37 @@ Public Class ctrFirmaCombustibile
         Else
             Select Case Comb.Categoria
                 Case clCombustibile.E_CATEGORIA.BIOMASSA_liquida_o_gassosa
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.Biomassa_solida
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.Carbone
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.Elettricita
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.GASolio
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.Gas
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.GPL
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.OLIO
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.RSU
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.TElERAFFRESCAMENTO
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
 
                 Case clCombustibile.E_CATEGORIA.TeleRISCALDAMENTO
-                    bollette = edificio.GetBolletta(Comb.Categoria, "")
+                    bollette = ClGlobal.edificio.GetBolletta(Comb.Categoria, "")
             End Select
         End If
 
@@ -511,7 +511,7 @@ Public Class ctrFirmaCombustibile
                 If ChiamatoDaDiagnosi Then
                     gridLetture(gridLetture.RowCount, 6).CellValue = bollette(n).Consumo * pDiagnosi.Consumi.FattoreDiConversione
                 Else
-                    gridLetture(gridLetture.RowCount, 6).CellValue = bollette(n).Consumo * edificio.Consumi.FattoreDiConversione
+                    gridLetture(gridLetture.RowCount, 6).CellValue = bollette(n).Consumo * ClGlobal.edificio.Consumi.FattoreDiConversione
                 End If
 
                 durata = DateDiff(DateInterval.Day, CDate(gridLetture(gridLetture.RowCount, 1).CellValue), CDate(gridLetture(gridLetture.RowCount, 2).CellValue)) + 1
@@ -672,7 +672,7 @@ Public Class ctrFirmaCombustibile
         cmbCombustibile.Items.Clear()
 
         Dim cColl As New clCollezioneCombustibili
-        cColl.CaricaCombustibiliUsati(edificio, True, False, ChiamatoDaDiagnosi)
+        cColl.CaricaCombustibiliUsati(ClGlobal.edificio, True, False, ChiamatoDaDiagnosi)
 
         For Each c As clCombustibile In cColl
             frmDiagnosi.sostituisciParametriCombustibile(c)
@@ -715,7 +715,7 @@ Public Class ctrFirmaCombustibile
                 cmbCombustibile.Text = pDiagnosi.Consumi.Combustibile
             End If
         Else
-            If Not edificio Is Nothing AndAlso Not edificio.Consumi Is Nothing Then
+            If Not ClGlobal.edificio Is Nothing AndAlso Not ClGlobal.edificio.Consumi Is Nothing Then
                 gridLetture.BeginUpdate()
                 gridLetture.RowCount = ClGlobal.edificio.Consumi.Count
                 For i = 0 To ClGlobal.edificio.Consumi.Count - 1
@@ -774,9 +774,9 @@ Public Class ctrFirmaCombustibile
             pDiagnosi.Consumi.MetodoLettura = cmbMetodoLettura.Text
             pDiagnosi.Consumi.Combustibile = cmbCombustibile.Text
         Else
-            If edificio Is Nothing Then Exit Sub
+            If ClGlobal.edificio Is Nothing Then Exit Sub
 
-            edificio.Consumi.Clear()
+            ClGlobal.edificio.Consumi.Clear()
             For i = 1 To gridLetture.RowCount
                 If gridLetture(i, 4).Text = "" OrElse Not IsNumeric(gridLetture(i, 4).CellValue) Then Continue For
                 Dim clL As New clConsumo
@@ -788,12 +788,12 @@ Public Class ctrFirmaCombustibile
                 clL.TempMedia = gridLetture(i, 7).CellValue
                 clL.Ore = gridLetture(i, 8).CellValue
                 clL.Note = gridLetture(i, 11).CellValue
-                edificio.Consumi.Add(clL)
+                ClGlobal.edificio.Consumi.Add(clL)
             Next
-            edificio.Consumi.ConoscoEnergia = chkConoscoConsumoEnergia.Checked
-            edificio.Consumi.CalcolaGGAuto = chkGGAuto.Checked
-            edificio.Consumi.MetodoLettura = cmbMetodoLettura.Text
-            edificio.Consumi.Combustibile = cmbCombustibile.Text
+            ClGlobal.edificio.Consumi.ConoscoEnergia = chkConoscoConsumoEnergia.Checked
+            ClGlobal.edificio.Consumi.CalcolaGGAuto = chkGGAuto.Checked
+            ClGlobal.edificio.Consumi.MetodoLettura = cmbMetodoLettura.Text
+            ClGlobal.edificio.Consumi.Combustibile = cmbCombustibile.Text
         End If
     End Sub
 
@@ -845,7 +845,7 @@ Public Class ctrFirmaCombustibile
                     End If
                 Else
                     If Not chkConoscoConsumoEnergia.Checked Then
-                        gridLetture(r, 6).CellValue = Format(gridLetture(r, 5).CellValue * edificio.Consumi.FattoreDiConversione, "0")
+                        gridLetture(r, 6).CellValue = Format(gridLetture(r, 5).CellValue * ClGlobal.edificio.Consumi.FattoreDiConversione, "0")
                     End If
                 End If
 
@@ -856,7 +856,7 @@ Public Class ctrFirmaCombustibile
                     End If
                 Else
                     If chkConoscoConsumoEnergia.Checked Then
-                        gridLetture(r, 5).CellValue = Format(gridLetture(r, 6).CellValue / edificio.Consumi.FattoreDiConversione, "0.00")
+                        gridLetture(r, 5).CellValue = Format(gridLetture(r, 6).CellValue / ClGlobal.edificio.Consumi.FattoreDiConversione, "0.00")
                     End If
                 End If
         End Select
@@ -912,7 +912,7 @@ Public Class ctrFirmaCombustibile
         If ChiamatoDaDiagnosi Then
             consumiClass = pDiagnosi.Consumi
         Else
-            consumiClass = edificio.Consumi
+            consumiClass = ClGlobal.edificio.Consumi
         End If
 
         ' The conversion factor is the fuel's lower heating value. A zero is replaced by 1 so the

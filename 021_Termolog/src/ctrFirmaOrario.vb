@@ -708,7 +708,7 @@ Public Class ctrFirmaOrario
         diagramma.ImprovePerformance = True
 
         diagramma.PrimaryXAxis.ForeColor = Color.Black
-        diagramma.PrimaryXAxis.Font = Strumenti.fontNuovo
+        diagramma.PrimaryXAxis.Font = Strumenti.Programma.fontNuovo
         diagramma.PrimaryXAxis.LineType.DashStyle = Drawing2D.DashStyle.Solid
         diagramma.PrimaryXAxis.LineType.ForeColor = Color.Silver
         diagramma.PrimaryXAxis.TickLabelsDrawingMode = Syncfusion.Windows.Forms.Chart.ChartAxisTickLabelDrawingMode.AutomaticMode
@@ -727,7 +727,7 @@ Public Class ctrFirmaOrario
         diagramma.PrimaryYAxis.Range.Min = 0
         diagramma.PrimaryYAxis.RangeType = Syncfusion.Windows.Forms.Chart.ChartAxisRangeType.Auto
         diagramma.PrimaryYAxis.Format = "#,##0.00"
-        diagramma.PrimaryYAxis.Font = Strumenti.fontNuovo
+        diagramma.PrimaryYAxis.Font = Strumenti.Programma.fontNuovo
         diagramma.PrimaryYAxis.GridLineType.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
         diagramma.PrimaryYAxis.GridLineType.ForeColor = Color.FromArgb(255, 230, 230, 230)
         diagramma.PrimaryYAxis.ForeColor = Color.Black
@@ -738,10 +738,10 @@ Public Class ctrFirmaOrario
 
         diagramma.Titles(0).Margin = 0
 
-        diagramma.Titles(0).Font = Strumenti.fontNuovo
+        diagramma.Titles(0).Font = Strumenti.Programma.fontNuovo
         diagramma.Titles(0).ForeColor = Drawing.Color.Black
 
-        diagramma.Legend.Font = Strumenti.fontNuovo
+        diagramma.Legend.Font = Strumenti.Programma.fontNuovo
         diagramma.Legend.Alignment = Syncfusion.Windows.Forms.Chart.ChartAlignment.Center
         diagramma.Legend.Position = Syncfusion.Windows.Forms.Chart.ChartDock.Right
         ' This second assignment overrides the Center set two lines above.
@@ -1051,7 +1051,7 @@ Public Class ctrFirmaOrario
         dove.DataSource = Tabella
         dove.RowHeadersVisible = False
         dove.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        dove.RowHeadersDefaultCellStyle.Font = Strumenti.fontNuovo
+        dove.RowHeadersDefaultCellStyle.Font = Strumenti.Programma.fontNuovo
         Dim c As DataGridViewColumn
         For Each c In dove.Columns
             c.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
@@ -1063,7 +1063,7 @@ Public Class ctrFirmaOrario
         dove.Columns(2).HeaderText = "%"
         dove.HighlightSelectedColumnHeaders = False
         For Each r As DataGridViewRow In dove.Rows
-            r.DefaultCellStyle.Font = Strumenti.fontNuovoItalic
+            r.DefaultCellStyle.Font = Strumenti.Programma.fontNuovoItalic
         Next
         dove.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
     End Sub
@@ -1102,7 +1102,7 @@ Public Class ctrFirmaOrario
             lsS.ApplicationFieldFormat = TXTextControl.ApplicationFieldFormat.MSWord Or TXTextControl.ApplicationFieldFormat.HighEdit Or TXTextControl.ApplicationFieldFormat.MSWordTXFormFields
 
             On Error Resume Next
-            Dim stream As String = IO.Path.Combine(Strumenti.Folder_Templates, "firmaenergetica.doc")
+            Dim stream As String = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "firmaenergetica.doc")
             TextControl1.Text = ""
             ' The text control is made visible but moved past this control's right edge.
             TextControl1.Left = Me.Width + 20
@@ -1293,7 +1293,7 @@ Public Class ctrFirmaOrario
             posCursor = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(CDbl(txtLimH_T.Value), ChartControl1.PrimaryYAxis.Range.Min))
             Dim posCursorMax As Point = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(CDbl(txtLimH_T.Value), ChartControl1.PrimaryYAxis.Range.Max))
             e.Graphics.DrawLine(Pens.Silver, posCursorMax.X, posCursor.Y, posCursorMax.X, posCursorMax.Y)
-            e.Graphics.DrawString(txtLimH_T.Value.ToString, Strumenti.fontNuovoPiccolo, Brushes.Black, CType(posCursor, PointF), stringFormat)
+            e.Graphics.DrawString(txtLimH_T.Value.ToString, Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, CType(posCursor, PointF), stringFormat)
 
             Dim minPoint As Point = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(ChartControl1.PrimaryXAxis.Range.Min, ChartControl1.PrimaryYAxis.Range.Min))
             Dim posT As New Drawing.SolidBrush(Color.FromArgb(100, Color.Silver))
@@ -1305,7 +1305,7 @@ Public Class ctrFirmaOrario
             posCursor = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(ChartControl1.PrimaryXAxis.Range.Min, CDbl(txtLimH_P.Value)))
             Dim posCursorMax As Point = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(ChartControl1.PrimaryXAxis.Range.Max, CDbl(txtLimH_P.Value)))
             e.Graphics.DrawLine(Pens.Silver, posCursorMax.X, posCursor.Y, posCursorMax.X, posCursorMax.Y)
-            e.Graphics.DrawString(txtLimH_P.Value.ToString, Strumenti.fontNuovoPiccolo, Brushes.Black, CType(posCursor, PointF), stringFormat)
+            e.Graphics.DrawString(txtLimH_P.Value.ToString, Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, CType(posCursor, PointF), stringFormat)
 
             Dim minPoint As Point = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(ChartControl1.PrimaryXAxis.Range.Min, ChartControl1.PrimaryYAxis.Range.Max))
             Dim posT As New Drawing.SolidBrush(Color.FromArgb(100, Color.Silver))
@@ -1357,11 +1357,11 @@ Public Class ctrFirmaOrario
 
     Private Sub txtLimH_P_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLimH_P.KeyPress, txtLimH_T.KeyPress
         On Error Resume Next
-        ' Both '.' and ',' are turned into Strumenti.Sep_Dec, so either key enters the decimal
+        ' Both '.' and ',' are turned into Strumenti.Programma.Sep_Dec, so either key enters the decimal
         ' separator.
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
-            If Not e.KeyChar.ToString.Equals(Strumenti.Sep_Dec) Then
-                e.KeyChar = CChar(Strumenti.Sep_Dec)
+            If Not e.KeyChar.ToString.Equals(Strumenti.Programma.Sep_Dec) Then
+                e.KeyChar = CChar(Strumenti.Programma.Sep_Dec)
             End If
         End If
     End Sub

@@ -60,7 +60,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
     Dim QH_nd(11) As Double
     Dim QC_nd(11) As Double
 
-    Dim IgnoraEventiMotore As Boolean = False
+    Friend IgnoraEventiMotore As Boolean = False
 #End Region
 
 #Region "Evento condiviso con i grafici"

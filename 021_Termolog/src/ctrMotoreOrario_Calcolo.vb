@@ -103,7 +103,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
 #Region "Private Property"
 
 
-    Private Property Ready As Boolean
+    Friend Property Ready As Boolean
     Private pDiagnosi As clDiagnosi
 #End Region
 

@@ -438,19 +438,19 @@ Partial Public Class ctrRisultati_MotoreOrario
             ' Converts .NET's Sunday-first DayOfWeek into the Monday = 1 to Sunday = 7 numbering
             ' passed to Valori.
             Select Case data.DayOfWeek
-                Case RensaTra.Monday
+                Case DayOfWeek.Monday
                     giornoSettimana = 1
-                Case RensaTra.Tuesday
+                Case DayOfWeek.Tuesday
                     giornoSettimana = 2
-                Case RensaTra.Wednesday
+                Case DayOfWeek.Wednesday
                     giornoSettimana = 3
-                Case RensaTra.Thursday
+                Case DayOfWeek.Thursday
                     giornoSettimana = 4
-                Case RensaTra.Friday
+                Case DayOfWeek.Friday
                     giornoSettimana = 5
-                Case RensaTra.Saturday
+                Case DayOfWeek.Saturday
                     giornoSettimana = 6
-                Case RensaTra.Sunday
+                Case DayOfWeek.Sunday
                     giornoSettimana = 7
             End Select
 

@@ -179,7 +179,7 @@ Public Class frmUCR_Edil
 
             'aggiungo nodo appartamento solo se abbiamo centralizzato non riscaldamento
         Else
-            For index = 0 To edificio.UnitàImmobiliari.Count - 1
+            For index = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 Dim nodoSub As New Node()
                 Dim ui As Archivi.Edificio.UnitàImmobiliare = ClGlobal.edificio.UnitàImmobiliari(index)
                 nodoSub.Text = ui.Nome
@@ -332,7 +332,7 @@ Public Class frmUCR_Edil
         Dim qualeCalcolare = E_QUANTO_CALCOLO.U_INTERA
         ' Passing the building GUID selects the whole-building scope; any other GUID is treated as
         ' a single unit.
-        If guidUI = edificio.GUID Then
+        If guidUI = ClGlobal.edificio.GUID Then
             qualeCalcolare = E_QUANTO_CALCOLO.U_CONDOMINIO
         End If
 
@@ -350,10 +350,10 @@ Public Class frmUCR_Edil
     Private Sub PreparaStrutturePerVerifica(guidUI As String)
         On Error Resume Next
         Dim tipoCert As ElencoStrutturePerVerifica.E_CERTIFICAZIONE = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
-        If guidUI = edificio.GUID Then
+        If guidUI = ClGlobal.edificio.GUID Then
             tipoCert = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.Condominio
         End If
-        verifiche_MILANO = New ElencoStrutturePerVerifica(tipoCert, guidUI, ElencoStrutturePerVerifica.E_COSA_VERIFICO.Verifica_trasmittanze, edificio, progettoCorrente, folderTemp)
+        verifiche_MILANO = New ElencoStrutturePerVerifica(tipoCert, guidUI, ElencoStrutturePerVerifica.E_COSA_VERIFICO.Verifica_trasmittanze, ClGlobal.edificio, progettoCorrente, folderTemp)
 
         ' Each Btrx dictionary is assigned only when its zone collection exists.
         ' PreparaPerVerifica runs last so that it sees them.
@@ -474,7 +474,7 @@ Public Class frmUCR_Edil
                     ' Without CENED+2 the results table is exported silently. With CENED+2 nothing
                     ' is generated here, and Esporta copies whatever file is already in
                     ' folderTemp.
-                    Using frminvo = New frmTabelleRisultati_2013(frmTabelleRisultati_2013.E_COSA.Involucro_H, edificio, progettoCorrente, progettoCorrente.folderTemp, False, False, "", False)
+                    Using frminvo = New frmTabelleRisultati_2013(frmTabelleRisultati_2013.E_COSA.Involucro_H, ClGlobal.edificio, progettoCorrente, progettoCorrente.folderTemp, False, False, "", False)
                         frminvo.EsportazioneSilente()
                     End Using
 
@@ -493,7 +493,7 @@ Public Class frmUCR_Edil
             Case clUCR_Edil_Doc.E_TIPO_DOC.Ponti
                 Return StampaPonti()
             Case clUCR_Edil_Doc.E_TIPO_DOC.Rinnovabili
-                Dim rinn As Termolog.Elementi.Rinnovabili = New Termolog.Elementi.Rinnovabili(edificio, progettoCorrente, progettoCorrente.folderTemp)
+                Dim rinn As Termolog.Elementi.Rinnovabili = New Termolog.Elementi.Rinnovabili(ClGlobal.edificio, progettoCorrente, progettoCorrente.folderTemp)
                 Return rinn.Stampa_RelazioneRinnovabili()
             Case clUCR_Edil_Doc.E_TIPO_DOC.Verifiche
                 'scrivo il file da copiare
@@ -568,7 +568,7 @@ Public Class frmUCR_Edil
 
         ' Stampa ignores how this dialog ends; the Legge10 case always returns False, so the
         ' export continues.
-        Using FrmStampaAutomatica As New FrmStampaAutomatica(progettoCorrente, edificio, progettoCorrente.folderTemp, percorsoDoc, ClGlobal.E_COSA_STAMPO.L10, errore, "", Nothing)
+        Using FrmStampaAutomatica As New FrmStampaAutomatica(progettoCorrente, ClGlobal.edificio, progettoCorrente.folderTemp, percorsoDoc, ClGlobal.E_COSA_STAMPO.L10, errore, "", Nothing)
             FrmStampaAutomatica.EscludiAllegati = True
 
             If Not errore Then
@@ -604,7 +604,7 @@ Public Class frmUCR_Edil
 
                 '' aggiorno Tabelle
                 ' il progetto non necessita di uuuGuid come parametro
-                Elementi.Isolamento.SostituisciCampiRelazione_Tabelle(edificio, progettoCorrente, progettoCorrente.folderTemp, txtApp, Nothing, Nothing)
+                Elementi.Isolamento.SostituisciCampiRelazione_Tabelle(ClGlobal.edificio, progettoCorrente, progettoCorrente.folderTemp, txtApp, Nothing, Nothing)
 
                 frmStatus.Avanza(1)
 
@@ -696,7 +696,7 @@ Public Class frmUCR_Edil
 
                 '' aggiorno Tabelle
                 ' il progetto non necessita di uuuGuid come parametro
-                Elementi.Isolamento.SostituisciCampiRelazione_Tabelle(edificio, progettoCorrente, progettoCorrente.folderTemp, txtApp, Nothing, Nothing)
+                Elementi.Isolamento.SostituisciCampiRelazione_Tabelle(ClGlobal.edificio, progettoCorrente, progettoCorrente.folderTemp, txtApp, Nothing, Nothing)
 
 
                 frmStatus.Avanza(1)
@@ -839,7 +839,7 @@ Public Class frmUCR_Edil
             File.Delete(fileDest)
         End If
 
-        Dim isCondominio As Boolean = (guidUI = edificio.GUID)
+        Dim isCondominio As Boolean = (guidUI = ClGlobal.edificio.GUID)
 
         'devo caricare le strutture
         If IsNothing(verifiche_MILANO) OrElse Not verifiche_MILANO.GUID_Certificazione = guidUI Then
@@ -885,7 +885,7 @@ Public Class frmUCR_Edil
         If isCondominio Then
             ds.Tables("ucredil").Rows.Add(My.Resources.Intero_edificio)
         Else
-            ds.Tables("ucredil").Rows.Add(edificio.UnitàImmobiliari.Find(guidUI).Nome)
+            ds.Tables("ucredil").Rows.Add(ClGlobal.edificio.UnitàImmobiliari.Find(guidUI).Nome)
         End If
 
         doc.MailMerge.ExecuteNestedGroup(ds, mergeGroupNames)
@@ -1225,7 +1225,7 @@ Public Class frmUCR_Edil
             ' Without CENED+2 the useful area is summed from the units: all of them for the whole
             ' building, only the matching one otherwise. Units of 80, 95 and 60 m² give 235.00 for
             ' the whole building.
-            For index = 0 To edificio.UnitàImmobiliari.Count - 1
+            For index = 0 To ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 Dim ui As Archivi.Edificio.UnitàImmobiliare = ClGlobal.edificio.UnitàImmobiliari(index)
 
                 If isCondominio OrElse ui.GUID = guidUI Then

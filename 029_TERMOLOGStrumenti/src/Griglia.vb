@@ -1007,4 +1007,20 @@ Public Class Griglia
     End Sub
 
 
+    ''' <summary>
+    ''' The title of a grid that holds only its title (one row, the text in its last column, as 021's hourly statistics
+    ''' lay it out): the title is written anew in row 1, in bold as the other green titles.
+    ''' </summary>
+    Public Shared Sub Titolo_Verde(ByVal griglia As GridControl, ByVal descrizione As String)
+        On Error Resume Next
+        If griglia.RowCount < 1 Then griglia.RowCount = 1
+        Dim colonna As Integer = griglia.ColCount
+        griglia(1, colonna).Text = descrizione
+        griglia(1, colonna).Font.Bold = True
+        griglia(1, colonna).Font.Size = 10
+        griglia(1, colonna).HorizontalAlignment = GridHorizontalAlignment.Left
+        griglia.RowHeights(1) = 25
+        griglia(1, colonna).VerticalAlignment = GridVerticalAlignment.Bottom
+    End Sub
+
 End Class

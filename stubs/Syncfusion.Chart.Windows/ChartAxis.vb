@@ -75,5 +75,9 @@ Namespace Syncfusion.Windows.Forms.Chart
             If ValueType = ChartValueType.Logarithmic Then v = Math.Pow(LogBase, v)
             Return v.ToString(If(String.IsNullOrEmpty(Format), "G4", Format))
         End Function
+
+        ' named by 021 (signature charts): the axis value shown under the crosshair; whether the range takes in zero (kept as set)
+        Public Property ShowCrosshairTooltip As Boolean
+        Public Property PreferZero As Boolean
     End Class
 End Namespace

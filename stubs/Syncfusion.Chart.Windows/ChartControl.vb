@@ -323,5 +323,10 @@ Namespace Syncfusion.Windows.Forms.Chart
             Next
             Return w + 8
         End Function
+
+        ' named by 021 (signature charts): the crosshair following the mouse and whether the mouse zooms along x / y (kept as set; this chart draws no crosshair and does not zoom)
+        Public ReadOnly Property Crosshair As New ChartCrosshairInfo
+        Public Property EnableXZooming As Boolean
+        Public Property EnableYZooming As Boolean
     End Class
 End Namespace

@@ -4,5 +4,8 @@ Namespace TXTextControl
         ' named by part 028 (solar): the page of the saved document
         Public Property PageMargins As PageMargins
         Public Property PageSize As System.Drawing.SizeF
+        ' named by 021 (hourly results): how pictures are written and the index of the picture format (kept as set)
+        Public Property ImageSaveMode As ImageSaveMode
+        Public Property ImageExportFilterIndex As Integer
     End Class
 End Namespace

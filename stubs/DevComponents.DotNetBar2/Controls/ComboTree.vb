@@ -119,5 +119,9 @@ Namespace DevComponents.DotNetBar.Controls
             MyBase.OnSelectedIndexChanged(e)
             RaiseEvent SelectionChanged(Me, New DevComponents.AdvTree.AdvTreeNodeEventArgs(SelectedNode))
         End Sub
+        ' Opens the drop-down list.
+        Public Sub ShowDropDown()
+            DroppedDown = True
+        End Sub
     End Class
 End Namespace
