@@ -188,7 +188,7 @@ Partial Public Class FrmStampaAutomatica
             UI.Add(p_ed.UnitàImmobiliari(i).GUID, p_ed.UnitàImmobiliari(i))
         Next
 
-        If cosastampo = E_COSA_STAMPO.Scheda Then
+        If cosastampo = E_COSA_STAMPO.STAMPA_CLASSICA Then
             If p_prog.IsCalcolatoMotoreCENED2 Then
                 ' Nothing else adds to UInonCalcolatotramitemotoreCENED, so its later Count checks
                 ' depend only on this call.
@@ -275,7 +275,7 @@ Partial Public Class FrmStampaAutomatica
             Else 'Centralizzato
                 If p_prog.IsCalcolatoMotoreCENED2 Then
                     'Imapianto centralizzato ma le terminali sono decentralizzate
-                    If UInonCalcolatotramitemotoreCENED.Count > 0 AndAlso (Not ClCENED_Plus_2_0.UIcalcolata(p_ed.GUID, E_DECRETO.Decreto_SuperBonus)) Then
+                    If UInonCalcolatotramitemotoreCENED.Count > 0 AndAlso (Not ClCENED_Plus_2_0.UIcalcolata(p_ed.GUID, eDECRETO.Decreto_SuperBonus)) Then
                         ' prog here is the imported global project, not the p_prog argument.
                         If Not prog.SoloBonusFiscali Then
                             MsgBox(My.Resources.Resources.L_impianto_di_riscaldamento_è_, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Avviso")
@@ -305,7 +305,7 @@ Partial Public Class FrmStampaAutomatica
         If Not IsNothing(progrTermolog) Then
             progrTermolog.Value = progrTermolog.Maximum
         End If
-        If cosastampo = E_COSA_STAMPO.Scheda Then
+        If cosastampo = E_COSA_STAMPO.STAMPA_CLASSICA Then
             If prog.SchemiSelezionati.Count > 0 Then
                 ' A fresh ListBox item collection holds the selected schemes as attachments. When
                 ' none are selected, Allegati is left as it is.
@@ -317,7 +317,7 @@ Partial Public Class FrmStampaAutomatica
             End If
 
         End If
-        If cosastampo = E_COSA_STAMPO.LogEnergia Then
+        If cosastampo = E_COSA_STAMPO.RelazioneENREAL Then
             DirectCast(CtrStampaAutomatica1, TERMOLOG.CtrStampaAutomatica).ExpandablePanel1.Expanded = False
         End If
 
@@ -335,32 +335,32 @@ Partial Public Class FrmStampaAutomatica
         On Error Resume Next
         Select Case prog.Decreto
             ' These five decrees share the national templates.
-            Case E_DECRETO.Decreto_Asseverazione_EcoBonus, E_DECRETO.Decreto_Requisiti_FER, E_DECRETO.Decreto_Attuativo, E_DECRETO.Decreto_SuperBonus_office, E_DECRETO.Decreto_SuperBonus_house
+            Case eDECRETO.Decreto_Asseverazione_EcoBonus, eDECRETO.Decreto_Requisiti_FER, eDECRETO.Decreto_Attuativo, eDECRETO.Decreto_SuperBonus_office, eDECRETO.Decreto_SuperBonus_house
                 Select Case prog.TipoIntervento_Legge90
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_via_resid_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Naevlarix.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.USO_DIVERSO_residenziale_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_Naevlarix.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_in_uso_diverso
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Naevlarix.txt")
                 End Select
-            Case E_DECRETO.Decreto_LOMBARDIA
+            Case eDECRETO.Decreto_LOMBARDIA
                 Select Case prog.TipoIntervento_Legge90
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_via_resid_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Lombardia.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.USO_DIVERSO_residenziale_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_Lombardia.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_in_uso_diverso
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Lombardia.txt")
                 End Select
 
-            Case E_DECRETO.Decreto_EMILIA_ROMAGNA
+            Case eDECRETO.Decreto_EMILIA_ROMAGNA
                 Select Case prog.TipoIntervento_Legge90
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_via_resid_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_EmiliaRomagna.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.USO_DIVERSO_residenziale_terziario
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_EmiliaRomagna.txt")
-                    Case clProgetto.E_INTERVENTI_LEGGE90.RIQUALIFICAZIONE_in_uso_diverso
+                    Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_EmiliaRomagna.txt")
                 End Select
         End Select

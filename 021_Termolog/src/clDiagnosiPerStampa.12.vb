@@ -97,12 +97,12 @@ Partial Public Class clDiagnosiPerStampa
         ' row order in the printed table follows edificio.UnitàImmobiliari. "N2" uses the current
         ' culture with two decimals, for example 1234.5 prints as "1.234,50" under an Italian
         ' culture.
-        For Each ui As UnitàImmobiliare In edificio.UnitàImmobiliari
-            ds.Tables("UISeV").Rows.Add(ui.Nome, ui.Superficie_2013.ToString("N2"), ui.VolumeLordo_H_2013.ToString("N2"), ui.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(0, ui.GUID, edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(0, ui.GUID, edificio).ToString("N2"))
+        For Each ui As UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
+            ds.Tables("UISeV").Rows.Add(ui.Nome, ui.Superficie_2013.ToString("N2"), ui.VolumeLordo_H_2013.ToString("N2"), ui.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(0, ui.GUID, ClGlobal.edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(0, ui.GUID, ClGlobal.edificio).ToString("N2"))
         Next
         ' The net-area calls take 0 and the unit GUID for unit rows, but 2 and an empty GUID for
         ' this building row.
-        ds.Tables("UISeV").Rows.Add("Intero edificio", edificio.Superficie_2013.ToString("N2"), edificio.VolumeLordo_H_2013.ToString("N2"), edificio.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(2, "", edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(2, "", edificio).ToString("N2"))
+        ds.Tables("UISeV").Rows.Add("Intero ClGlobal.edificio", ClGlobal.edificio.Superficie_2013.ToString("N2"), ClGlobal.edificio.VolumeLordo_H_2013.ToString("N2"), ClGlobal.edificio.SsuV_2013.ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_H(2, "", ClGlobal.edificio).ToString("N2"), pProgettoCorrente.IstanzaProprieta.Calcola_SuperficieNetta_C(2, "", ClGlobal.edificio).ToString("N2"))
 
         p1.MailMerge.ExecuteNestedGroup(ds, fields)
 '------------------------------------------------------
@@ -118,7 +118,7 @@ Partial Public Class clDiagnosiPerStampa
             ' accumulates the W row of the table.
             Dim ListOre(11) As Double
 
-            Dim griglieEnergia As Object = New clGriglia_EnergiaPrimaria(edificio, prog, folderTemp, True, s3_1.GrigliaEnergie, Nothing, "", False, False, "", False)
+            Dim griglieEnergia As Object = New clGriglia_EnergiaPrimaria(ClGlobal.edificio, prog, folderTemp, True, s3_1.GrigliaEnergie, Nothing, "", False, False, "", False)
             griglieEnergia.Setta_Um(clGriglia_Base.E_UM.kWh)
             griglieEnergia.CreazioneTabelle()
             ' The grid is made tall enough to show every row at once, using the height of row 1
@@ -191,7 +191,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim collFinestre As New Archivi.Elementi.clCollezioneFinestre(pFoldertemp)
         ' The windows are loaded ordered by Ordinale. The serramenti table takes its name,
         ' orientation, size and Uw from these objects, matched by id to the structures list.
-        collFinestre.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Ordinale, "", False, False)
+        collFinestre.RetrieveFromDB(Programma.Nome_dbRelazioneCorrente(pFoldertemp), pProgettoCorrente, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.naturale, "", False, False)
         ds = New DataSet
         ds.Tables.Add("pareti")
         ds.Tables("pareti").Columns.Add("NomeStruttura", GetType(String))
@@ -217,7 +217,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
 
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.VERTICALE Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("pareti").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -299,7 +299,7 @@ Partial Public Class clDiagnosiPerStampa
         trovato = False
         'controlla se è inserita almeno una struttura opaca
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_LATERALE_SU_ZONA_NON_RISCALDA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.OPACA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO) Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("solai").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -308,7 +308,7 @@ Partial Public Class clDiagnosiPerStampa
         Next
         'stessa cosa per le precalcolate
         For i As Integer = 0 To pProgettoCorrente.IstanzaProprieta.gb_Strutture.Count - 1
-            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.INFERIORE_ORIZZONTALE_VERSO_ZONA_NON_RISCALDATA OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.SOLAIO_SU_CANTINA) Then
+            If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA AndAlso (pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoPrecalcolata = clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO OrElse pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).TipoOpaca = clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO) Then
                 If pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     ds.Tables("solai").Rows.Add(pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).Nome, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).verso, pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).spessore.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).U.ToString("N2"), pProgettoCorrente.IstanzaProprieta.gb_Strutture(i).C.ToString("N2"))
                     trovato = True
@@ -414,20 +414,20 @@ Partial Public Class clDiagnosiPerStampa
         ' Only heating plants in the "STATODIFATTO" state list their generators. For each
         ' generator, the plant named by GUID_appartenenza leads to the heating system GUID_SI_H,
         ' and that system's type gives the fluid column: Aria, Acqua or Diretto.
-        For Each CT As cl_CentraleTermica In edificio.CentraliTermiche
+        For Each CT As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
             If CT.Serve_H AndAlso CT.Stato = "STATODIFATTO" Then
                 If Not IsNothing(CT.generatori_XML) Then
                     For Each gen As clGeneratoreBase_XML In CT.generatori_XML
-                        For Each CTb In edificio.CentraliTermiche
+                        For Each CTb In ClGlobal.edificio.CentraliTermiche
                             If CTb.GUID = gen.GUID_appartenenza Then
-                                For Each SIH In edificio.SistemiImpiantistici_H
+                                For Each SIH In ClGlobal.edificio.SistemiImpiantistici_H
                                     If SIH.GUID = CTb.GUID_SI_H Then
                                         Select Case SIH.Tipologia
-                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaPrim
+                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                 fluido1 = "Aria"
-                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ConvOradiante
+                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                 fluido1 = "Acqua"
-                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ElettricoDiretto_Irraggiamento
+                                            Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                 fluido1 = "Diretto"
                                         End Select
                                         Exit For
@@ -457,7 +457,7 @@ Partial Public Class clDiagnosiPerStampa
         If (Not pDiagnosi Is Nothing AndAlso pDiagnosi.EdificioNonDotatoDiImpianto_RAFF_2013 = False) Or (pDiagnosi Is Nothing AndAlso prog.EdificioNonDotatoDiImpianto_RAFF_2013 = False) Then
             'verifica se sono state indicate dei generatori attivi per il raffrescamento
             Dim almenoUno_raff As Boolean = False
-            For Each CT As cl_CentraleTermica In edificio.CentraliTermiche
+            For Each CT As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                 ' This presence check ignores Stato, while the rows below keep only "STATODIFATTO"
                 ' plants. An empty result then disappears through RemoveEmptyGroup.
                 If CT.Serve_C AndAlso Not IsNothing(CT.generatori_XML) AndAlso CT.generatori_XML.Count > 0 Then
@@ -491,22 +491,22 @@ Partial Public Class clDiagnosiPerStampa
                 table = New DictionaryEntry("gen_raff1", String.Empty)
                 fields.Add(table)
                 fluido1 = ""
-                For Each CT As cl_CentraleTermica In edificio.CentraliTermiche
+                For Each CT As cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                     If CT.Serve_C AndAlso CT.Stato = "STATODIFATTO" Then
                         If Not IsNothing(CT.generatori_XML) Then
                             For Each gen As clGeneratoreBase_XML In CT.generatori_XML
-                                For Each CTc In edificio.CentraliTermiche
+                                For Each CTc In ClGlobal.edificio.CentraliTermiche
                                     If CTc.GUID = gen.GUID_appartenenza Then
                                         ' Same lookup as for heating, but through the cooling
                                         ' systems and GUID_SI_C.
-                                        For Each SIh In edificio.SistemiImpiantistici_C
+                                        For Each SIh In ClGlobal.edificio.SistemiImpiantistici_C
                                             If SIh.GUID = CTc.GUID_SI_C Then
                                                 Select Case SIh.Tipologia
-                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.AriaPrim
+                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                                                         fluido1 = "Aria"
-                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ConvOradiante
+                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                                                         fluido1 = "Acqua"
-                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.ElettricoDiretto_Irraggiamento
+                                                    Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                                                         fluido1 = "Diretto"
                                                 End Select
                                                 Exit For
@@ -535,7 +535,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim almeno_1_Tipo_preraffUTA As Boolean = False
         ' Both flags consider only units in the "STATODIFATTO" state. The loop stops as soon as
         ' both are true, because later units cannot change the result.
-        For Each uta In edificio.UTA
+        For Each uta In ClGlobal.edificio.UTA
             If uta.Stato = "STATODIFATTO" Then
                 If uta.Serve_H = True Then
                     almeno_1_Tipo_prepostRiscUTA = True
@@ -572,7 +572,7 @@ Partial Public Class clDiagnosiPerStampa
             fields.Clear()
             table = New DictionaryEntry("UTA_risc", String.Empty)
             fields.Add(table)
-            For Each uta In edificio.UTA
+            For Each uta In ClGlobal.edificio.UTA
                 ' The heating UTA table lists every existing unit that serves heating. Each row
                 ' carries both its pre/post-heating and pre-cooling coil types.
                 If uta.Serve_H And uta.Stato = "STATODIFATTO" Then 'la serve!
@@ -620,7 +620,7 @@ Partial Public Class clDiagnosiPerStampa
             fields.Clear()
             table = New DictionaryEntry("UTA_raff", String.Empty)
             fields.Add(table)
-            For Each uta In edificio.UTA
+            For Each uta In ClGlobal.edificio.UTA
                 If uta.Serve_C And uta.Stato = "STATODIFATTO" Then 'la serve!
                     Dim tipoPreriscUTA As String = tipoPreriscUTAdaIndiceAStringa(uta.PrePostRiscaldamento_Tipo)
                     Dim tipoPreraffUTA As String = tipoPreraffUTAdaIndiceAStringa(uta.PreRaffrescamento_Tipo)
@@ -673,13 +673,13 @@ Partial Public Class clDiagnosiPerStampa
             Dim collZone = New clCollezione_ZoneRiscaldate(pProgettoCorrente, pFoldertemp, False)
             ' Zones are read from the database with the Simulazione filter, not taken from the
             ' envelope results used for the charts.
-            collZone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.Simulazione, edificio, "", True, False, False)
+            collZone.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", True, False, False)
             Dim totale As Integer = 0
             For Each ZR As clZonaRiscaldata_11300 In collZone
                 For Each LOC As clLocale_11300 In ZR.collLocali
                     For Each V In LOC.collVentilazione_Servizi
                         ' Only mechanical ventilation entries of the Trad type are listed.
-                        If V.boolVentilazioneMeccanica AndAlso V.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Trad Then
+                        If V.boolVentilazioneMeccanica AndAlso V.PortataDiretta.PortataMeccanica.cmbTipologiaVentilazione = clLocale_Ventilazione_PortataMeccanica.E_TipologiaVentilazione.Ventilazione_meccanica_controllata Then
                             ' When mch is set, the flows are multiplied by 3600 and labelled m³/h,
                             ' otherwise they are printed in m³/s. For example, 0.05 becomes 180
                             ' m³/h. Choose maps QualeServizio 0, 1 and 2 to H, C and V. Any other
@@ -746,9 +746,9 @@ Partial Public Class clDiagnosiPerStampa
             ChartClass.NomeFile = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_INVOLUCRO.html")
             ' The first unit's GUID is used as a filter. With centralized heating every zone
             ' counts, otherwise only the zones of the first unit.
-            GUIDUI = edificio.UnitàImmobiliari(0).GUID
+            GUIDUI = ClGlobal.edificio.UnitàImmobiliari(0).GUID
             For Each zr As clZonaRiscaldata_11300 In collZoneRiscaldate
-                If edificio.CENTRALIZZATO_Riscaldamento OrElse zr.GUID_UI = GUIDUI Then
+                If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento OrElse zr.GUID_UI = GUIDUI Then
 
                     ' Signs are set for the balance chart. For heating, transmission and
                     ' ventilation are positive and solar and internal gains negative. For cooling
@@ -826,7 +826,7 @@ Partial Public Class clDiagnosiPerStampa
         If pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI Then
             collZoneRiscaldateHtot = istanzaINVOLUCRO_SDF_TAILORED.ZoneRiscaldate_INV
         Else
-            Dim _ris_Involucro = mdRisultati11300.CalcolaInvolucro(edificio.GUID, ImpiantoACw, edificio, prog, folderTemp)
+            Dim _ris_Involucro = mdRisultati11300.CalcolaInvolucro(ClGlobal.edificio.GUID, ImpiantoACw, ClGlobal.edificio, prog, folderTemp)
             collZoneRiscaldateHtot = _ris_Involucro.ZoneRiscaldate_INV
         End If
 
@@ -900,7 +900,7 @@ Partial Public Class clDiagnosiPerStampa
                             Case "Parete"
                                 If coord >= 0 Then ripartizione("Pareti")(coord) += disp.OutINV.H_Risc(0)
                                 coeffH("Coefficiente H")(0) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.ParOrizz_SuTerreno
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(0) Is Nothing Then coeffH("Limite")(0) = 0
                                     ' The limit is area times limit U. For example, 20 m² × 0.30
@@ -922,7 +922,7 @@ Partial Public Class clDiagnosiPerStampa
                                 End If
                             Case "Pavimento"
                                 coeffH("Coefficiente H")(1) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PavimentoAppoggiatoTerreno
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(1) Is Nothing Then coeffH("Limite")(1) = 0
                                     coeffH("Limite")(1) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -938,7 +938,7 @@ Partial Public Class clDiagnosiPerStampa
                                 End If
                             Case "Soffitto"
                                 coeffH("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.SoffittoVersoNONccsa
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(2) Is Nothing Then coeffH("Limite")(2) = 0
                                     coeffH("Limite")(2) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -956,7 +956,7 @@ Partial Public Class clDiagnosiPerStampa
                                 ' Roofs share position 2 with ceilings, so the chart shows them as
                                 ' one bar.
                                 coeffH("Coefficiente H")(2) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.CoperturaVersoNONccsa
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(2) Is Nothing Then coeffH("Limite")(2) = 0
                                     coeffH("Limite")(2) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -973,7 +973,7 @@ Partial Public Class clDiagnosiPerStampa
                             Case "Porta"
                                 If coord >= 0 Then ripartizione("Porte e cassonetti")(coord) += disp.OutINV.H_Risc(0)
                                 coeffH("Coefficiente H")(3) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.VerticaleVtr
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(3) Is Nothing Then coeffH("Limite")(3) = 0
                                     coeffH("Limite")(3) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)
@@ -1015,7 +1015,7 @@ Partial Public Class clDiagnosiPerStampa
 
                             Case "Stru. vs terreno"
                                 coeffH("Coefficiente H")(6) += disp.OutINV.H_Risc(0)
-                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.PavimentoAppoggiatoTerreno
+                                u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
                                 If Ulimiteoriginale > 0 Then
                                     If coeffH("Limite")(6) Is Nothing Then coeffH("Limite")(6) = 0
                                     coeffH("Limite")(6) += disp.AreaNetta * u.CalcolaULimite_Struttura(0)

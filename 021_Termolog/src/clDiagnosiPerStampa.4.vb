@@ -22,7 +22,7 @@ Partial Public Class clDiagnosiPerStampa
         Dim arrayPiastrella As List(Of Archivi.Certificazione.Sostituzione) = New List(Of Archivi.Certificazione.Sostituzione)
 
         For Each piastrella As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-            If piastrella.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.piastrella Then
+            If piastrella.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                 If piastrella.GUIDSolareFoto <> "" Then
                     ' If more than one plant has the same GUID, the intervention is added once per
                     ' match.
@@ -86,7 +86,7 @@ Partial Public Class clDiagnosiPerStampa
             ' This lists every panel intervention in the scenario, not only the current one, so
             ' the same list appears in each plant section.
             For Each intervento As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If intervento.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.piastrella Then
+                If intervento.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                     ds.Tables("gSolare").Rows.Add(intervento.TestoSostituzione)
 
                 End If
@@ -159,7 +159,7 @@ Partial Public Class clDiagnosiPerStampa
             ' The monthly values and the total are each divided by 3.6, for example 180 / 3.6
             ' gives "50.0". The irradiation list is read at indexes 0 to 11, while
             ' EnergiaCaptataConvertita is read at 1 to 12.
-            ds.Tables("FV_producibilita").Rows.Add((solare.Sole.H_MM_ConOstruzioni.Item(0) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(1) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(2) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(3) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(4) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(5) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(6) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(7) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(8) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(9) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(10) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni.Item(11) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni_TOTALE / 3.6).ToString("N1"), solare.EnergiaCaptataConvertita(1).ToString("N1"), solare.EnergiaCaptataConvertita(2).ToString("N1"), solare.EnergiaCaptataConvertita(3).ToString("N1"), solare.EnergiaCaptataConvertita(4).ToString("N1"), solare.EnergiaCaptataConvertita(5).ToString("N1"), solare.EnergiaCaptataConvertita(6).ToString("N1"), solare.EnergiaCaptataConvertita(7).ToString("N1"), solare.EnergiaCaptataConvertita(8).ToString("N1"), solare.EnergiaCaptataConvertita(9).ToString("N1"), solare.EnergiaCaptataConvertita(10).ToString("N1"), solare.EnergiaCaptataConvertita(11).ToString("N1"), solare.EnergiaCaptataConvertita(12).ToString("N1"), solare.EnergiaCaptataConvertitaAnnuale.ToString("N1"))
+            ds.Tables("FV_producibilita").Rows.Add((solare.Sole.H_MM_ConOstruzioni(0) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(1) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(2) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(3) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(4) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(5) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(6) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(7) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(8) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(9) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(10) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni(11) / 3.6).ToString("N1"), (solare.Sole.H_MM_ConOstruzioni_TOTALE / 3.6).ToString("N1"), solare.EnergiaCaptataConvertita(1).ToString("N1"), solare.EnergiaCaptataConvertita(2).ToString("N1"), solare.EnergiaCaptataConvertita(3).ToString("N1"), solare.EnergiaCaptataConvertita(4).ToString("N1"), solare.EnergiaCaptataConvertita(5).ToString("N1"), solare.EnergiaCaptataConvertita(6).ToString("N1"), solare.EnergiaCaptataConvertita(7).ToString("N1"), solare.EnergiaCaptataConvertita(8).ToString("N1"), solare.EnergiaCaptataConvertita(9).ToString("N1"), solare.EnergiaCaptataConvertita(10).ToString("N1"), solare.EnergiaCaptataConvertita(11).ToString("N1"), solare.EnergiaCaptataConvertita(12).ToString("N1"), solare.EnergiaCaptataConvertitaAnnuale.ToString("N1"))
             docFindTemp.MailMerge.ExecuteNestedGroup(ds, fieldNamesNested)
 
 

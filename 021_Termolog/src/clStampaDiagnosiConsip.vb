@@ -77,7 +77,7 @@ Public Class clStampaDiagnosiConsip
         'Accodo tutto
         For Each nomefile As String In listaPath
             If IO.File.Exists(nomefile) Then
-                GestoreSyncfusion.AccodaFile(DocDiag, nomefile, False)
+                TERMOLOG.Strumenti.GestoreSyncfusion.AccodaFile(DocDiag, nomefile, False)
                 ' Each part is deleted once appended, so the fixed temporary names are free for
                 ' the next run.
                 IO.File.Delete(nomefile)
@@ -87,7 +87,7 @@ Public Class clStampaDiagnosiConsip
         'Salvo
         If Not IsNothing(DocDiag) Then
             'Applico lo stile standard
-            GestoreSyncfusion.ApplicaStile(DocDiag)
+            TERMOLOG.Strumenti.GestoreSyncfusion.ApplicaStile(DocDiag)
             'Salvo il documento
             DocDiag.Save(NomeFileStampato)
             'Chiudo il documento
@@ -164,9 +164,9 @@ Public Class clStampaDiagnosiConsip
         ' and the results cite the same appendix; 12 applies to every intervention type not listed
         ' here.
         Dim Riferimento_Normativo_in_Tabella As String = "Appendice 12 del Capitolato tecnico CONSIP"
-        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sostituzione_generatore_range_12_35kw Then
+        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore Then
             Riferimento_Normativo_in_Tabella = "Appendice 11 del Capitolato tecnico CONSIP"
-        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sost_aumento_Pgen_fino_potenza_max_consentita_range_12_35kw Then
+        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE Then
             Riferimento_Normativo_in_Tabella = "Appendice 9 del Capitolato tecnico CONSIP"
         End If
 
@@ -322,9 +322,9 @@ Public Class clStampaDiagnosiConsip
         ' Same appendix choice as on the cover; appended after Risultati_TableEdificio because
         ' that call replaces both lists.
         Dim Riferimento_Normativo_in_Tabella As String = "Appendice 12 del Capitolato tecnico CONSIP"
-        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sostituzione_generatore_range_12_35kw Then
+        If p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_sostituzione_del_solo_generatore_di_calore Then
             Riferimento_Normativo_in_Tabella = "Appendice 11 del Capitolato tecnico CONSIP"
-        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.manutenz_impianto_ristrut_impianto_sost_aumento_Pgen_fino_potenza_max_consentita_range_12_35kw Then
+        ElseIf p_prog.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.SOSTITUZIONE_GENERATORE Then
             Riferimento_Normativo_in_Tabella = "Appendice 9 del Capitolato tecnico CONSIP"
         End If
 
@@ -892,7 +892,7 @@ Public Class clStampaDiagnosiConsip
         ZoneArchivio = New Archivi.Edificio.clCollezione_ZoneRiscaldate(p_prog, foldertemp, False)
         ' Only heating zones are loaded, so Find in Risultati_TableZR can only resolve zones of
         ' that kind.
-        ZoneArchivio.RetrieveFromDB(Nothing, Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_RISCALDAMENTO, p_ed, String.Empty, False, False, False)
+        ZoneArchivio.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_RISCALDAMENTO, p_ed, String.Empty, False, False, False)
 
 
         '------------------------------------------------

@@ -19,7 +19,7 @@ Partial Public Class clStampaL10_sf
         Dim wd As New WordDocument
 
         ' May be Nothing. Every section below tests for that and merges a placeholder row instead.
-        Dim VerificaLeggi As VerificheDiLegge.clVerificheLegge90 = get_VerificheLegge90(risultati_2013.GUID_Certificazione)
+        Dim VerificaLeggi As VerificheDiLegge.clVerificheLegge90 = VerificheLegge90(risultati_2013.GUID_Certificazione)
 
         Dim temp As String
         If schema = 1 Then
@@ -107,7 +107,7 @@ Partial Public Class clStampaL10_sf
             Dim requestValue As clCollezione_ZoneRiscaldate = inv.ZoneRiscaldate_INV
             Dim requestValue_NO_e_SERRE As clCollezione_ZoneConfinanti = inv.ZoneNON_e_SerreSolari_INV
 
-            Dim x1 As New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.LEGGE10, "", ElencoStrutturePerVerifica.E_COSA_VERIFICO.VERIFICA_A_REQUISITI_MINIMI, p_ed, p_prog, P_foldertemp)
+            Dim x1 As New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.INTERO_EDIFICIO, "", ElencoStrutturePerVerifica.E_COSA_VERIFICO.VerificheDiLegge, p_ed, p_prog, P_foldertemp)
             ' Set before PreparaPerVerifica, which runs after the dictionaries are assigned.
             x1.StoCompilandoRelazioneIsolamento = True
 
@@ -364,7 +364,7 @@ Partial Public Class clStampaL10_sf
                 ' permeability enum's description text.
                 For Each skip_val As clElementoVerifica_U In x1.VerificaU_Serramenti
                     dataset.Tables("Serramenti_U").Rows.Add(
-                     New Object() {skip_val.Descrizione, skip_val.U_str, skip_val.Ulimite_str, GetEnumDescription(skip_val.Permeabilita)})
+                     New Object() {skip_val.Descrizione, skip_val.U_str, skip_val.Ulimite_str, Archivi.clProgetto.GetEnumDescription(CType(skip_val.Permeabilita, Archivi.Elementi.Finestra.E_CLASSE_PERMEABILITA))})
                 Next
             Else
                 dataset.Tables("Serramenti_U").Rows.Add(
