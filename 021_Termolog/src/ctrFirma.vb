@@ -1625,7 +1625,7 @@ Public Class ctrFirma
             ' Only fields of the template just loaded, at or after the insertion point, are
             ' filled.
             If Q1.Start >= i2 Then
-                Select Case Q1.Parameters.Item(0).ToUpper
+                Select Case Q1.Parameters(0).ToUpper
                     Case "INDIRIZZO"
                         If chiamatoDaDiagnosi Then
                             Q1.Text = pDiagnosi.Indirizzo & ClGlobal.prog.NCivico & ", " & IIf(pDiagnosi.CAP = "", "", pDiagnosi.CAP & " ") & pDiagnosi.Comune & IIf(pDiagnosi.Provincia = "", "", " (" & pDiagnosi.Provincia & ")")

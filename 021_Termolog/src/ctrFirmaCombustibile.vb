@@ -169,7 +169,7 @@ Public Class ctrFirmaCombustibile
 
         gridLetture.ThemeName = "Metro"
         gridLetture.ThemesEnabled = True
-        Dim metroColors As Syncfusion.Windows.Forms.GridMetroColors = New Syncfusion.Windows.Forms.GridMetroColors()
+        Dim metroColors As Syncfusion.Windows.Forms.Grid.GridMetroColors = New Syncfusion.Windows.Forms.Grid.GridMetroColors()
         metroColors.HeaderBottomBorderColor = Color.FromArgb(235, 235, 235)
         gridLetture.SetMetroStyle(metroColors)
 

@@ -473,8 +473,8 @@ Partial Public Class ctrRisultati_Legge90
             For i = numeroPaginaProcessata - 1 To 0 Step -1
                 Dim percorsoImmagine As String = IO.Path.Combine(ClGlobal.folderTemp, String.Format("scrRisultatiNew{0}.png", i.ToString))
                 Dim page As Syncfusion.Pdf.PdfPage = pdfDocument.Pages.Add
-                Dim graphic As PdfGraphics = page.Graphics
-                Dim pdfBitMap As New PdfBitmap(percorsoImmagine)
+                Dim graphic As Syncfusion.Pdf.PdfGraphics = page.Graphics
+                Dim pdfBitMap As New Syncfusion.Pdf.PdfBitmap(percorsoImmagine)
                 graphic.DrawImage(pdfBitMap, 0, 0)
                 pdfBitMap.Dispose()
             Next

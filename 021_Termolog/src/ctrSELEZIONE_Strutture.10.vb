@@ -381,8 +381,8 @@ Partial Class ctrSELEZIONE_Strutture
         ' Months 1 to 12 map to indexes 0 to 11 of DatiMesiVerifica and of the 2013 monthly
         ' series.
         For indiceDatiDaCaricare As Integer = 1 To 12
-            pCondizioniContornoPerGlaser.DatiMesiVerifica(indiceDatiDaCaricare - 1).Fie = prog.istanzaComune.Fie_2013.Item(indiceDatiDaCaricare - 1)
-            pCondizioniContornoPerGlaser.DatiMesiVerifica(indiceDatiDaCaricare - 1).Te = prog.istanzaComune.Temperatura_MediaMensile_2013.Item(indiceDatiDaCaricare - 1)
+            pCondizioniContornoPerGlaser.DatiMesiVerifica(indiceDatiDaCaricare - 1).Fie = prog.istanzaComune.Fie_2013(indiceDatiDaCaricare - 1)
+            pCondizioniContornoPerGlaser.DatiMesiVerifica(indiceDatiDaCaricare - 1).Te = prog.istanzaComune.Temperatura_MediaMensile_2013(indiceDatiDaCaricare - 1)
         Next
     End Sub
 

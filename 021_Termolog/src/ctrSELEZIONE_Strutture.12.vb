@@ -362,7 +362,7 @@ Partial Class ctrSELEZIONE_Strutture
 
                     Dim lFilePonteXML As String = Path.Combine(lFolderPonteDecompresso, "pontefem.xml")
 
-                    Dim lPonteXML As New PontiTermici.PonteTermicoFEM
+                    Dim lPonteXML As New Archivi.PontiTermici.PonteTermicoFEM
 
                     'carica il file nella variabile con il nuovo nome
                     Dim pFileReaderP As New IO.StreamReader(lFilePonteXML)

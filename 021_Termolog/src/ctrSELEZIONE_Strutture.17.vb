@@ -168,7 +168,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 ' Only four category names are listed here, one fewer than the type labels above.
                 categoria = Choose(Me.TabControlAdv2.SelectedIndex + 1, "Pareti", "Coperture", "Pavimenti", "Porte") + "/" + op.DisperdeVerso
             Case 5
-                Dim f As New Elementi.Finestra(Programma.Nome_db, ClGlobal.prog, ClGlobal.folderTemp)
+                Dim f As New Archivi.Elementi.Finestra(Programma.Nome_db, ClGlobal.prog, ClGlobal.folderTemp)
                 f.RetrieveFromId(Programma.Nome_db, id, Nothing)
                 ' A window is uploaded as a group: the window first, then the opaque glass of each
                 ' pane that names one.
@@ -198,7 +198,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 End If
                 categoria = "Serramenti" & "/" & f.DisperdeVerso
             Case 6
-                Dim pt As New Elementi.PonteTermico
+                Dim pt As New Archivi.Elementi.PonteTermico
                 pt.RetrieveFromId(Programma.Nome_db, id, True, Nothing)
                 Dim el As New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.pontetermico, pt.Nome, pt.ToXML)
                 Dim gr As New Cloud.ElementiCloud
@@ -223,7 +223,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 categoria = "Ponti termici" & "/" & pt.Categoria
 
             Case 7
-                Dim pr As New Elementi.Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
+                Dim pr As New Archivi.Elementi.Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
                 pr.RetrieveFromId(Programma.Nome_db, id, Nothing)
                 Dim el As New Cloud.ElementoCloud(Cloud.ElementoCloud.E_ELEMENTO.Precalcolata, pr.Nome, pr.ToXML)
                 Dim gr As New Cloud.ElementiCloud
@@ -273,7 +273,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 categoria = "Combustibili"
 
             Case 9, 10
-                Dim mat As New Elementi.Materiale
+                Dim mat As New Archivi.Elementi.Materiale
                 mat.RetrieveFromId(Programma.Nome_db, id, False)
                 Using str As New StreamWriter(path_temp_file_xml)
                     Dim w As New XmlTextWriter(str)

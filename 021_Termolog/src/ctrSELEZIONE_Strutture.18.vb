@@ -93,15 +93,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     ' Box and under-window associations are told apart by Sopra, not by Tipo.
                     ' Sopra true is shown as the box and false as the under-window part. If
                     ' several exist, the last one wins.
-                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.TIPO_ASS.CASSONETTO, _
-                         Archivi.Elementi.Finestra.E_ASSOCIAZIONE.TIPO_ASS.SOTTOFINESTRA
+                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura, _
+                         Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata
                         If finestra.Finestre_Associazioni(n).Sopra Then
                             assocCassonetto = finestra.Finestre_Associazioni(n)
                         ElseIf Not finestra.Finestre_Associazioni(n).Sopra Then
                             assocSottoFinestra = finestra.Finestre_Associazioni(n)
                         End If
 
-                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.TIPO_ASS.PONTE_TERMICO
+                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico
                         node = New DevComponents.AdvTree.Node()
                         node.Text = strRientro & _
                                     "Ponte termico associato: " & finestra.Finestre_Associazioni(n).Descrizione & _

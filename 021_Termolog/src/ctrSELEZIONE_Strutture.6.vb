@@ -253,7 +253,7 @@ Partial Class ctrSELEZIONE_Strutture
         ' gb_Strutture is indexed from 1 to gb_numStrutture.
         For i As Integer = 1 To ns
 
-            str = ClGlobal.prog.IstanzaProprieta.gb_Strutture.Item(i)
+            str = ClGlobal.prog.IstanzaProprieta.gb_Strutture(i)
 
             usata = False
             Select Case str.Tipo

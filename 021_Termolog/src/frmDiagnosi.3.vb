@@ -359,7 +359,7 @@ Partial Public Class frmDiagnosi
     Private Sub Bollette_Bulk(oggetto As ctrBollette)
         On Error Resume Next
 
-        Using frm As New frmDiagnosi_Bollette
+        Using frm As New TERMOLOG.Solare.frmDiagnosi_Bollette
             ' The dialog proposes the last date already in the control as the start.
             frm.DataPartenza = oggetto.dammiUltimaData
             If frm.ShowDialog = DialogResult.OK Then
@@ -368,15 +368,15 @@ Partial Public Class frmDiagnosi
                 Dim Delta As DateInterval
                 Dim deltaN As Integer = 1
                 Select Case frm.Cadenza
-                    Case frmDiagnosi_Bollette.E_CADENZA.Mensile
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Mensile
                         Delta = DateInterval.Month
-                    Case frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.BimensilBimetrale
                         Delta = DateInterval.Month
                         deltaN = 2
-                    Case frmDiagnosi_Bollette.E_CADENZA.Trimestrale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Trimestrale
                         Delta = DateInterval.Month
                         deltaN = 3
-                    Case frmDiagnosi_Bollette.E_CADENZA.Annuale
+                    Case TERMOLOG.Solare.frmDiagnosi_Bollette.E_CADENZA.Annuale
                         Delta = DateInterval.Year
                 End Select
                 ' New rows must go after the existing ones, so move to the last row before adding.

@@ -119,17 +119,17 @@ Partial Public Class frmDiagnosi
         ' The node name is read before the tree is cleared, because clearing disposes the nodes.
         If (Not Me.AdvTree1.SelectedNode Is Nothing) Then SelTab = Me.AdvTree1.SelectedNode.Name
 
-        lbl(0) = Me.Bollette_Nome(Me.CtrBolletteGas)
-        lbl(1) = Me.Bollette_Nome(Me.CtrBolletteBiomassaSol)
-        lbl(2) = Me.Bollette_Nome(Me.CtrBolletteEl)
-        lbl(3) = Me.Bollette_Nome(Me.CtrBolletteGasolio)
-        lbl(4) = Me.Bollette_Nome(Me.CtrBolletteGPL)
-        lbl(5) = Me.Bollette_Nome(Me.CtrBolletteOlio)
-        lbl(6) = Me.Bollette_Nome(Me.CtrBolletteTelerisc)
-        lbl(7) = Me.Bollette_Nome(Me.CtrBolletteCarbone)
-        lbl(8) = Me.Bollette_Nome(Me.CtrBolletteBiomassaLiq)
-        lbl(9) = Me.Bollette_Nome(Me.CtrBolletteRifiuti)
-        lbl(10) = Me.Bollette_Nome(Me.CtrBolletteTeleraff)
+        lbl(0) = Me.Bollette_Conta(Me.CtrBolletteGas)
+        lbl(1) = Me.Bollette_Conta(Me.CtrBolletteBiomassaSol)
+        lbl(2) = Me.Bollette_Conta(Me.CtrBolletteEl)
+        lbl(3) = Me.Bollette_Conta(Me.CtrBolletteGasolio)
+        lbl(4) = Me.Bollette_Conta(Me.CtrBolletteGPL)
+        lbl(5) = Me.Bollette_Conta(Me.CtrBolletteOlio)
+        lbl(6) = Me.Bollette_Conta(Me.CtrBolletteTelerisc)
+        lbl(7) = Me.Bollette_Conta(Me.CtrBolletteCarbone)
+        lbl(8) = Me.Bollette_Conta(Me.CtrBolletteBiomassaLiq)
+        lbl(9) = Me.Bollette_Conta(Me.CtrBolletteRifiuti)
+        lbl(10) = Me.Bollette_Conta(Me.CtrBolletteTeleraff)
         lbl(11) = ""
 
         Costi(0) = Bollette_Costo(Me.CtrBolletteGas)

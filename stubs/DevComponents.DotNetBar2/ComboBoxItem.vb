@@ -101,5 +101,7 @@ Namespace DevComponents.DotNetBar
             Me.New()
             Me.Name = name
         End Sub
+        ' named by 021 (results tables): where the item sits in its bar (kept as set)
+        Public Property ItemAlignment As eItemAlignment
     End Class
 End Namespace

@@ -15,6 +15,12 @@ Namespace DevComponents.DotNetBar
             Me.BackColor = backColor
         End Sub
 
+        ' named by 021 (structures tree): text colour and a background shading from backColor to backColor2
+        Public Sub New(ByVal textColor As System.Drawing.Color, ByVal backColor As System.Drawing.Color, ByVal backColor2 As System.Drawing.Color)
+            Me.New(textColor, backColor)
+            Me.BackColor2 = backColor2
+        End Sub
+
         Public Property Border As eStyleBorderType
         Public Property BorderRight As eStyleBorderType
         Public Property BorderRightColor As System.Drawing.Color

@@ -9,5 +9,15 @@ Namespace Syncfusion.Pdf
         Public Sub Close(Optional completely As Boolean = False)
             Documento.Dispose()
         End Sub
+
+        ' named by 021 (results to PDF): the pages added to the document and how they are turned
+        Public ReadOnly Property PageSettings As New PdfPageSettings
+        Private _pagine As PdfPageCollection
+        Public ReadOnly Property Pages As PdfPageCollection
+            Get
+                If _pagine Is Nothing Then _pagine = New PdfPageCollection(Me)
+                Return _pagine
+            End Get
+        End Property
     End Class
 End Namespace

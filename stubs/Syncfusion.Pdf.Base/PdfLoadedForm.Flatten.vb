@@ -7,7 +7,7 @@ Namespace Syncfusion.Pdf.Parsing
     Partial Public Class PdfLoadedForm
 
         Friend Sub Appiattisci()
-            For Each page As PdfPage In Documento.Pages
+            For Each page As PdfSharp.Pdf.PdfPage In Documento.Pages
                 Dim annots = page.Elements.GetArray("/Annots")
                 If annots Is Nothing Then Continue For
                 Dim restano As New PdfArray(Documento)

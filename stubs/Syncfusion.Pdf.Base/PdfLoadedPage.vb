@@ -4,9 +4,9 @@ Imports PdfSharp.Pdf
 Namespace Syncfusion.Pdf
     Public Class PdfLoadedPage
         Inherits PdfPageBase
-        Private ReadOnly page As PdfPage
+        Private ReadOnly page As PdfSharp.Pdf.PdfPage
 
-        Public Sub New(p As PdfPage)
+        Public Sub New(p As PdfSharp.Pdf.PdfPage)
             page = p
         End Sub
 

@@ -18,5 +18,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                 BackColor = value
             End Set
         End Property
+        ' named by 021 (results tables): the colour of the item while selected (kept as set; the navigator highlights it)
+        Public Property SelectedColor As System.Drawing.Color
     End Class
 End Namespace

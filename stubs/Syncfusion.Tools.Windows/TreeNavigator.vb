@@ -61,6 +61,9 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Sub
         End Class
 
+        ' named by 021 (results tables): the width of the border (kept as set)
+        Public Property BorderThickness As Integer
+
         ' Raised when SelectedItem is set (by code or by a click on an item).
         Public Event SelectionChanged(sender As TreeNavigator, e As SelectionStateChangedEventArgs)
 
