@@ -242,7 +242,7 @@ Partial Class ctrSELEZIONE_Strutture
         If Not clCollezionePrecalcolate.EsisteElemento(nomedbRel, opz.Nome, indiceStruttura) Then
             opz.GUID = Guid.NewGuid.ToString
             opz.Visibile = True
-            clCollezionePrecalcolate.IniettaElementoLocale(opz, nomedbRel, gestiscoDragDropDaArchivioARelNew_Precalcolate)
+            clCollezionePrecalcolate.IniettaElementoLocale(opz, nomedbRel, gestiscoDragDropDaArchivioARelNew_Precalcolate, opz.Nome)
         Else
             If messaggio Then MsgBox(My.Resources.La_struttura_selezionata_è_già, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If

@@ -248,10 +248,10 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 tipoElemento = "OPACA_PRECALCOLATA"
                 immagine = pr.Immagine
                 Select Case pr.Tipo
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.copertura : categoria = "Coperture/" & pr.DisperdeVerso
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.parete : categoria = "Pareti/" & pr.DisperdeVerso
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.pavimento : categoria = "Pavimenti/" & pr.DisperdeVerso
-                    Case Elementi.Precalcolata.E_TIPO_PRECALCOLATA.porta : categoria = "Porte/" & pr.DisperdeVerso
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.copertura : categoria = "Coperture/" & pr.DisperdeVerso
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.parete : categoria = "Pareti/" & pr.DisperdeVerso
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.pavimento : categoria = "Pavimenti/" & pr.DisperdeVerso
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.porta : categoria = "Porte/" & pr.DisperdeVerso
                 End Select
 
             Case 8
@@ -268,7 +268,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 contenuto_xml = File.ReadAllText(path_temp_file_xml)
                 tipoElemento = "COMBUSTIBILE"
                 Dim percorso = Path.Combine(Programma.Folder_Immagini(), "combustibile.bmp")
-                My.Resources.Resources.gasolio.Save(percorso)
+                Archivi.My.Resources.gasolio.Save(percorso)
                 immagine = percorso
                 categoria = "Combustibili"
 

@@ -394,7 +394,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
         ' This runs after a copy and after a completed deletion. Because On Error Resume Next is
         ' active, a failure earlier in the sub still reaches this line.
-        AggiornaStrutture(folderTemp, prog, Nothing)
+        AggiornaStrutture(ClGlobal.folderTemp, prog, Nothing)
 
 
     End Sub
@@ -453,7 +453,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
             ' still to be visited. listaID, listaTipo and listaEliminabili were filled in the same
             ' order as dropNode, so one index serves all four.
             For i As Integer = dropNode.Count - 1 To 0 Step -1
-                EliminaDaRelazione_Tabella(dropNode(i).Tag, listaID(i), folderTemp)
+                EliminaDaRelazione_Tabella(dropNode(i).Tag, listaID(i), ClGlobal.folderTemp)
                 ' If the node has no next sibling, NextNode is Nothing. The resulting error is
                 ' skipped by On Error Resume Next, and chiaveNodoSuccessivo keeps the value from
                 ' the previous pass.
@@ -468,7 +468,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
         End If
         ' This refresh runs even when the user answers No.
-        AggiornaStrutture(folderTemp, prog, Nothing)
+        AggiornaStrutture(ClGlobal.folderTemp, prog, Nothing)
         listaID.Clear() : listaID = Nothing
         listaTipo.Clear() : listaTipo = Nothing
         listaEliminabili.Clear() : listaEliminabili = Nothing
