@@ -88,7 +88,7 @@ Partial Public Class SACECertificato2016
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 19
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 20
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 20
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 21
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA : .IDSistemaDiGenerazione = 24
 
@@ -338,7 +338,7 @@ Partial Public Class SACECertificato2016
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 29
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 30
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 30
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 31
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA : .IDSistemaDiGenerazione = 33
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 35
@@ -537,7 +537,7 @@ Partial Public Class SACECertificato2016
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 36
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 37
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 37
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 38
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA : .IDSistemaDiGenerazione = 40
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA_INTEGRATIVO : .IDSistemaDiGenerazione = 1
@@ -782,7 +782,7 @@ Partial Public Class SACECertificato2016
                     ' specified.
                     Select Case cen.generatori_XML(ngen).categoria
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE : .IDSistemaDiGenerazione = 1
-                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompa_di_calore : .IDSistemaDiGenerazione = 26
+                        Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE : .IDSistemaDiGenerazione = 26
                         Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO : .IDSistemaDiGenerazione = 26
 
                     End Select

@@ -24,7 +24,7 @@ Partial Public Class frmTermolog
 
         init_Form_SistemaRibbonBar(RibbonBarStampa_Last)
 
-        Tooltip_CreaSuper(SuperTooltip1, NewTABStampa, NewTABStampa.Text, "In questa sezione generi e scarichi i diversi documenti disponibili per il tuo progetto", My.Resources.Resources.stampa_L10, "Stampa i documenti del progetto", Nothing)
+        Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, NewTABStampa, NewTABStampa.Text, "In questa sezione generi e scarichi i diversi documenti disponibili per il tuo progetto", My.Resources.Resources.stampa_L10, "Stampa i documenti del progetto", Nothing)
         'CARICAMENTO CONTROLLI INTERNI AL RIBBON
         InitButton(butStampa_RelazioneDiagnosiDin, butStampa_RelazioneDiagnosiDin.Text, My.Resources.Resources.stampa_L10, My.Resources.Stampa_la_diagnosi_dinamica, eImagePosition.Top)
         InitButton(btnStampa_3D, btnStampa_3D.Text, My.Resources.Resources._3D_24, My.Resources.Visualizza_edificio_in_3D, eImagePosition.Top)
@@ -84,7 +84,7 @@ Partial Public Class frmTermolog
         InitButton(btnStampa_Modifica, btnStampa_Modifica.Text, My.Resources.Resources.modifica_24, My.Resources.Modifica, eImagePosition.Top)
         ' Each click flips the Checked state, so Modifica works as an on/off toggle.
         btnStampa_Modifica.AutoCheckOnClick = True
-        InitButton(btnStampa_Salva, btnStampa_Salva.Text, My.Resources.Resources.salva, My.Resources.Salva_il_documento_selezionato, eImagePosition.Top)
+        InitButton(btnStampa_Salva, btnStampa_Salva.Text, Archivi.My.Resources.Resources.salva, My.Resources.Salva_il_documento_selezionato, eImagePosition.Top)
         InitButton(btnStampa_Esporta, btnStampa_Esporta.Text, My.Resources.Resources.esporta_24, "Esporta il documento", eImagePosition.Top)
         InitButton(btnStampa_Elimina, btnStampa_Elimina.Text, My.Resources.Resources.elimina_24, My.Resources.Elimina_il_documento_seleziona, eImagePosition.Top)
         InitButton(btnStampa_Stampa, btnStampa_Stampa.Text, My.Resources.Resources.stampa_16, My.Resources.Stampa_il_documento_selezionat, eImagePosition.Top)

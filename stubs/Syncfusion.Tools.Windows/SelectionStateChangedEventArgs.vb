@@ -1,6 +1,6 @@
-' Stand-in for Syncfusion.Windows.Forms.Tools.SelectionStateChangedEventArgs: the arguments of TreeNavigator.SelectionChanged (the navigator's SelectedItem tells which item).
+' Stand-in for Syncfusion.Windows.Forms.Tools.SelectionStateChangedEventArgs: the arguments of TreeNavigator.SelectionChanged (the callers read none of them).
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class SelectionStateChangedEventArgs
-        Inherits System.EventArgs
+        Inherits EventArgs
     End Class
 End Namespace

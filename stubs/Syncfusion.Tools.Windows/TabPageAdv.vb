@@ -31,5 +31,26 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
 
         Public Property IsTransparent As Boolean
+
+        Public Event Closing(sender As Object, args As TabPageAdvClosingEventArgs)
+        Public Event Closed As System.EventHandler
+
+        ' From the tab's close box: asks Closing, then the control removes the page and Closed follows.
+        Friend Function ChiedeChiusura() As Boolean
+            Dim a As New TabPageAdvClosingEventArgs(Me)
+            RaiseEvent Closing(Me, a)
+            Return Not a.Cancel
+        End Function
+
+        ' Closes the page as its close box does: Closing may keep it; else it leaves its tab control and Closed follows.
+        Public Sub Close()
+            If Not ChiedeChiusura() Then Return
+            If Parent IsNot Nothing Then Parent.Controls.Remove(Me)
+            Chiusa()
+        End Sub
+
+        Friend Sub Chiusa()
+            RaiseEvent Closed(Me, System.EventArgs.Empty)
+        End Sub
     End Class
 End Namespace

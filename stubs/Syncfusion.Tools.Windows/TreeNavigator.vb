@@ -41,6 +41,9 @@ Namespace Syncfusion.Windows.Forms.Tools
             SelectedItem = DirectCast(sender, TreeMenuItem)
         End Sub
 
+        ' raised when another item becomes the selected one
+        Public Event SelectionChanged(sender As TreeNavigator, e As SelectionStateChangedEventArgs)
+
         Public Class ItemCollection
             Inherits System.Collections.ObjectModel.Collection(Of TreeMenuItem)
 
@@ -63,9 +66,6 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         ' named by 021 (results tables): the width of the border (kept as set)
         Public Property BorderThickness As Integer
-
-        ' Raised when SelectedItem is set (by code or by a click on an item).
-        Public Event SelectionChanged(sender As TreeNavigator, e As SelectionStateChangedEventArgs)
 
         ' the header's settings (the designer casts its HeaderCollection to this to set the font)
         Public Class NavigationHeader

@@ -31,7 +31,7 @@ Friend Class ctrWizard_Generali
 
     Public Property Skip As Boolean Implements RensaTra.Wizard.IWizardable.Skip
 
-    Public Sub New_Load()
+    Public Sub New_Load() Implements RensaTra.Wizard.IWizardable.New_Load
         On Error Resume Next
         esci = True
         ' The two upper panels are sized to their tables' bottom edges, so the description panel
@@ -133,7 +133,7 @@ Friend Class ctrWizard_Generali
     Implements RensaTra.Wizard.IWizardable.Init
         On Error Resume Next
         esci = True
-        Me.BackColor = CostantiColori.GRIGIO_CHIARO
+        Me.BackColor = Strumenti.CostantiColori.GRIGIO_CHIARO
         Me.PanelSinistra.BackColor = Color.White
         Me.PanelSinistra.Padding = New Padding(10, 0, 10, 0)
         Me.PanelSinistra.MinimumSize = New Size(900, 0)
@@ -388,7 +388,7 @@ Friend Class ctrWizard_Generali
 
 #End Region
 
-    Public Function Crea() As Boolean Implements RensaTra.Wizard.IWizardable.Crea
+    Public Function Crea() As Boolean
         ' Registra's checks and saves come first. A False result stops creation before any file or
         ' municipality data is copied. This method has no On Error, so exceptions from the calls
         ' below propagate to the caller.

@@ -1,0 +1,18 @@
+Namespace Edificio
+
+    Partial Public Class clCollezione_ZoneRiscaldate
+
+        ''' <summary>
+        ''' Loads the zones of the current report database as RetrieveFromDB does (no connection of the caller), then keeps
+        ''' only the cooled ones (boolRaffrescamentoPresente): the zones of the design cooling-load calculation (named by
+        ''' 021's summer loads, whose list is ZoneRiscaldate_conRAFF; written session 6).
+        ''' </summary>
+        Public Sub RetrieveFromDB_CalcoloProgetto_C(ByVal filtro As E_FILTRO, ByVal edificio As Edificio, Optional ByVal guid As String = "",
+                                                    Optional ByVal recuperaAncheLocali As Boolean = False, Optional ByVal recuperaAncheDispersioni As Boolean = False)
+            RetrieveFromDB(Nothing, filtro, edificio, guid, recuperaAncheLocali, recuperaAncheDispersioni)
+            Me.RemoveAll(Function(z) Not z.boolRaffrescamentoPresente)
+        End Sub
+
+    End Class
+
+End Namespace
