@@ -522,21 +522,21 @@ Partial Public Class clDiagnosiPerStampa
     Private Sub settaSchermature(ByRef tiposchermatura As String, ByRef posizioneSchermatura As String, ByVal sostituzione As TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura)
 
         Select Case sostituzione.TipoSchermatura
-            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.tenda
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA
                 tiposchermatura = "Tenda"
-            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.tendaAvvolgibile
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA_AVVOLGIBILE
                 tiposchermatura = "Tenda avvolgibile"
-            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.tendaVeneziana
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA_VENEZIANA
                 tiposchermatura = "Tenda veneziana"
-            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.persiane
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_PERSIANE
                 tiposchermatura = "Persiane"
-            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.frangisole
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_FRANGISOLE_A_LAMELLE_ORIZZONTALI_O_VERTICALI
                 tiposchermatura = "Frangisole a lamelle orizzontali o verticali"
-            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.tapparelle
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TAPPARELE
                 tiposchermatura = "Tapparelle"
         End Select
 
-        If sostituzione.TipoSchermatura = TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.tipoSchermatura.tenda Then
+        If sostituzione.TipoSchermatura = TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA Then
             Select Case sostituzione.PosizioneTenda
                 ' 0 is interior and 1 is exterior; other values leave the position unchanged.
                 Case 0 'interna
@@ -546,15 +546,15 @@ Partial Public Class clDiagnosiPerStampa
             End Select
         Else
             Select Case sostituzione.PosizioneSchermatura
-                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.posizSchermatura.esterno 'esterna
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_ESTERNA 'esterna
                     posizioneSchermatura = "Schermatura esterna"
-                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.posizSchermatura.interno 'interna
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTERNA 'interna
                     posizioneSchermatura = "Schermatura interna"
-                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.posizSchermatura.integrataIntercapedineNonVentilata
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_NON_VENTILATA
                     posizioneSchermatura = "Schermatura integrata con intercapedine non ventilata"
-                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.posizSchermatura.integrataIntercapedineVentilata_presaAriaDaEsterno
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_VENTILATA_E_PRESA_DARIA_DALLESTERNO
                     posizioneSchermatura = "Schermatura integrata con intercapedine ventilata e presa d'aria dall'esterno"
-                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.posizSchermatura.integrataIntercapedineVentilata_presaAriaDaInterno
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_VENTILATA_E_PRESA_DARIA_DALLINTERNO
                     posizioneSchermatura = "Schermatura integrata con intercapedine ventilata e presa d'aria dall'interno"
             End Select
         End If

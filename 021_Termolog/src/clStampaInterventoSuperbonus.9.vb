@@ -525,38 +525,38 @@ Partial Public Class clStampaInterventoSuperbonus
         '5	Tapparelle
 
         Select Case sostituzione.TipoSchermatura
-            Case TipoSchermatura.Tenda
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA
                 tipoSchermaturaStr = "Tenda"
-            Case TipoSchermatura.TendaAvvolgibile
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA_AVVOLGIBILE
                 tipoSchermaturaStr = "Tenda avvolgibile"
-            Case TipoSchermatura.TendaVeneziana
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA_VENEZIANA
                 tipoSchermaturaStr = "Tenda veneziana"
-            Case TipoSchermatura.Persiane
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_PERSIANE
                 tipoSchermaturaStr = "Persiane"
-            Case TipoSchermatura.FrangisoleLamelle
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_FRANGISOLE_A_LAMELLE_ORIZZONTALI_O_VERTICALI
                 tipoSchermaturaStr = "Frangisole a lamelle orizzontali o verticali"
-            Case TipoSchermatura.Tapparelle
+            Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TAPPARELE
                 tipoSchermaturaStr = "Tapparelle"
         End Select
 
-        If sostituzione.TipoSchermatura = TipoSchermatura.Tenda Then
+        If sostituzione.TipoSchermatura = TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_TIP_SCHERMATURA.E_ST_TENDA Then
             Select Case sostituzione.PosizioneTenda
-                Case Scenario.posTenda.Interna
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE_TENDA.E_ST_TENDA_INTERNA
                     posizioneSchermatura = "Interna"
-                Case Scenario.posTenda.Esterna
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE_TENDA.E_ST_TENDA_ESTERNA
                     posizioneSchermatura = "Esterna"
             End Select
         Else
             Select Case sostituzione.PosizioneSchermatura
-                Case Scenario.PosizioneSchermatura.InternoSpazioNonRiscaldato
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_ESTERNA
                     posizioneSchermatura = "Schermatura esterna"
-                Case Scenario.PosizioneSchermatura.InternoSpazioRiscaldato
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTERNA
                     posizioneSchermatura = "Schermatura interna"
-                Case Scenario.PosizioneSchermatura.EsternaIntercapedineNonVentilata
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_NON_VENTILATA
                     posizioneSchermatura = "Schermatura integrata con intercapedine non ventilata"
-                Case Scenario.PosizioneSchermatura.EsternaIntercapedineVentilataAdEsterno
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_VENTILATA_E_PRESA_DARIA_DALLESTERNO
                     posizioneSchermatura = "Schermatura integrata con intercapedine ventilata e presa d'aria dall'esterno"
-                Case Scenario.PosizioneSchermatura.EsternaIntercapedineVentilataAdInterno
+                Case TERMOLOG.Archivi.Certificazione.SostituzioneSchermatura.E_POS_SCHERMATURE.E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_VENTILATA_E_PRESA_DARIA_DALLINTERNO
                     posizioneSchermatura = "Schermatura integrata con intercapedine ventilata e presa d'aria dall'interno"
             End Select
         End If
@@ -570,23 +570,23 @@ Partial Public Class clStampaInterventoSuperbonus
     ''' </summary>
     Private Function tipoLampadaDaIndiceAString(indice As Integer) As String
         Select Case indice
-            Case ICLuci.E_TipoLampada.Incandescenza
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.INCANDESCENZA
                 Return "Incandescenza"
-            Case ICLuci.E_TipoLampada.Alogeni
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.ALOGENE
                 Return "Alogene"
-            Case ICLuci.E_TipoLampada.Fluorescenti
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.FLUORESCENIT
                 Return "Fluorescenti lineari"
-            Case ICLuci.E_TipoLampada.MercurioBassaPressione
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.MERCURIO
                 Return "Mercurio ad alta pressione"
-            Case ICLuci.E_TipoLampada.IoduriMetallici
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.IODURI
                 Return "Ioduri metallici"
-            Case ICLuci.E_TipoLampada.SodioBassaPressione
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.SODIO_BASSA_PRESSIONE
                 Return "Sodio a bassa pressione"
-            Case ICLuci.E_TipoLampada.SodioAltaPressione
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.SODIO_ALTA_PRESSIONE
                 Return "Sodio ad alta pressione"
-            Case ICLuci.E_TipoLampada.Induzione
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.INDUZIONE
                 Return "Induzione"
-            Case ICLuci.E_TipoLampada.LED
+            Case Sostituzione.E_TIPOLOGIA_RELAMPING.LED
                 Return "LED"
             Case Else
                 Return String.Empty

@@ -143,7 +143,7 @@ Partial Public Class clStampaL10_sf
 
                 ' Only the first plant linked to the system is used. With no plant, or a plant
                 ' outside the scenario list, the next zone is tried.
-                Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_H.Where(Function(x) x.GUID_Edificio_Impianto = sist.GUID).FirstOrDefault
+                Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_H.Where(Function(x) x.GUID_SI_H = sist.GUID).FirstOrDefault
 
                 If IsNothing(centrale) Then
 
@@ -303,7 +303,7 @@ Partial Public Class clStampaL10_sf
                         Continue For
                     End If
 
-                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_W.Where(Function(x) x.GUID_Edificio_Impianto = sist.GUID).FirstOrDefault
+                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_W.Where(Function(x) x.GUID_SI_H = sist.GUID).FirstOrDefault
 
                     If IsNothing(centrale) Then
 
@@ -470,7 +470,7 @@ Partial Public Class clStampaL10_sf
                     End If
 
 
-                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_C.Where(Function(x) x.GUID_Edificio_Impianto = sist.GUID).FirstOrDefault
+                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_C.Where(Function(x) x.GUID_SI_H = sist.GUID).FirstOrDefault
 
                     If IsNothing(centrale) Then
 

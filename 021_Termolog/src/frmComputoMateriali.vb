@@ -48,7 +48,7 @@ Public Class frmComputoMateriali
         pFolderTemp = folderT
         Me.btnEsporta.Image = My.Resources.Resources.modifica_24
         Me.btnstampa.Image = My.Resources.Resources.stampa_rilievo_24
-        Me.btnSalva.Image = My.Resources.Resources.salva
+        Me.btnSalva.Image = Archivi.My.Resources.Resources.salva
         Me.btnEsporta.Image = My.Resources.Resources.xml_24
         Me.btnEsporta.Tooltip = My.Resources.Esporta_il_computo_in_formato_
         Me.btnSalva.Tooltip = My.Resources.Esporta_il_computo_in_formato_0

@@ -44,12 +44,12 @@ Partial Public Class frmStampaProgettoDinamico
     End Sub
 
     Private Sub immaginiDefaultPicturebox()
-        pctCopertina.Image = My.Resources.Resources.copertina
-        PictureBoxLocalizzazione.Image = My.Resources.Resources.copertina
+        pctCopertina.Image = Archivi.My.Resources.Resources.copertina
+        PictureBoxLocalizzazione.Image = Archivi.My.Resources.Resources.copertina
         PictureBoxLocalizzazione.Update()
-        PictureBoxRilievoEdificio.Image = My.Resources.Resources.copertina
+        PictureBoxRilievoEdificio.Image = Archivi.My.Resources.Resources.copertina
         PictureBoxRilievoEdificio.Update()
-        PictureBoxRilievoImpianto.Image = My.Resources.Resources.copertina
+        PictureBoxRilievoImpianto.Image = Archivi.My.Resources.Resources.copertina
         PictureBoxRilievoImpianto.Update()
     End Sub
 

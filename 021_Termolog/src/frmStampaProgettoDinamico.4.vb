@@ -187,7 +187,7 @@ Partial Public Class frmStampaProgettoDinamico
                 txtDidascaliaLocalizzazione.Text = ""
                 ' The preview goes back to the placeholder resource, but its Tag keeps the removed
                 ' path.
-                PictureBoxLocalizzazione.Image = My.Resources.copertina
+                PictureBoxLocalizzazione.Image = Archivi.My.Resources.Resources.copertina
                 PictureBoxLocalizzazione.Update()
 
             Case 1
@@ -196,7 +196,7 @@ Partial Public Class frmStampaProgettoDinamico
                     dictRilievoFotoInv.Remove((PictureBoxRilievoEdificio.Tag))
                 End If
                 txtDidascaliaRilievoEdificio.Text = ""
-                PictureBoxRilievoEdificio.Image = My.Resources.copertina
+                PictureBoxRilievoEdificio.Image = Archivi.My.Resources.Resources.copertina
                 PictureBoxRilievoEdificio.Update()
 
             Case 2
@@ -205,7 +205,7 @@ Partial Public Class frmStampaProgettoDinamico
                     dictRilievoFotoImp.Remove((PictureBoxRilievoImpianto.Tag))
                 End If
                 txtDidascaliaRilievoImpianto.Text = ""
-                PictureBoxRilievoImpianto.Image = My.Resources.copertina
+                PictureBoxRilievoImpianto.Image = Archivi.My.Resources.Resources.copertina
                 PictureBoxRilievoImpianto.Update()
 
         End Select
@@ -235,7 +235,7 @@ Partial Public Class frmStampaProgettoDinamico
         ' ============================================================================
         On Error Resume Next
 
-        pctCopertina.Image = My.Resources.copertina
+        pctCopertina.Image = Archivi.My.Resources.Resources.copertina
         ' An empty Tag marks "no cover". popolaDictDatiForm passes it on unchanged as
         ' ImmagineCopertina.
         pctCopertina.Tag = ""

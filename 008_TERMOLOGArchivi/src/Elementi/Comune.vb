@@ -387,6 +387,9 @@ Partial Public Class Comune
         IDStazione = Num(riga, "IDStazione")
         Velvento_1994 = Num(riga, "VelVento")
         ZonaVento_1994 = Num(riga, "ZonaVento")
+        TMax_Estiva_1994 = Num(riga, "TMax")
+        Montano = Num(riga, "Montano") <> 0
+        SoggettoAdInfrazione = Num(riga, "Infrazione") <> 0
         TMax_Estiva_2013 = Num(riga, "TMax_2013")
         DeltaTMax_2013 = Num(riga, "DeltaTMax_2013")
         Velvento_2013 = Num(riga, "VelVento_2013")
