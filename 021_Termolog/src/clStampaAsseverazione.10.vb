@@ -837,7 +837,7 @@ finito:
                     Rest = 0
 
                     ' Any operating mode other than ON_OFF is reported as inverter.
-                    If tmpPDC.Item(i).TipoFunzionamento <> clGeneratoreBase_XML.E_MODALITA.ON_OFF Then
+                    If tmpPDC.Item(i).TipoFunzionamento <> Archivi.clPompaDiCalore.E_TipoFunzionamento.OnOff Then
                         Inverter = True
                     Else
                         Inverter = False
@@ -913,7 +913,7 @@ finito:
                 For i As Integer = 0 To tmpPDCGAS.Count - 1
                     Rest = 0
 
-                    If tmpPDCGAS.Item(i).TipoFunzionamento <> clGeneratoreBase_XML.E_MODALITA.ON_OFF Then
+                    If tmpPDCGAS.Item(i).TipoFunzionamento <> Archivi.clPompaDiCalore.E_TipoFunzionamento.OnOff Then
                         Inverter = True
                     Else
                         Inverter = False
@@ -992,7 +992,7 @@ finito:
 
                 For h As Integer = 0 To tmpibrido.Count - 1
 
-                    If tmpibrido.Item(h).genPDC.TipoFunzionamento <> clGeneratoreBase_XML.E_MODALITA.ON_OFF Then
+                    If tmpibrido.Item(h).genPDC.TipoFunzionamento <> Archivi.clPompaDiCalore.E_TipoFunzionamento.OnOff Then
                         Inverter = True
                     Else
                         Inverter = False

@@ -551,8 +551,8 @@ Partial Public Class clStampaAsseverazione
             For Each sost As Archivi.Certificazione.Sostituzione In listaSerramenti_TRAIANTE_PresenteInScenario
                 If sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.finestra Then
 
-                    Dim serraLeftPrima As Archivi.Elementi.Finestra = listaSerramenti.Find(sost.IdPrima)
-                    Dim serraLeftDopo As Archivi.Elementi.Finestra = listaSerramenti.Find(sost.IdDopo)
+                    Dim serraLeftPrima As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(sost.IdPrima))
+                    Dim serraLeftDopo As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(sost.IdDopo))
 
                     'per la chiusura oscurante o schermatura solare
                     If serraLeftDopo.boolNessunaSchermaturaMobile = False OrElse serraLeftDopo.SenzaTapparelle = False Then
@@ -789,7 +789,7 @@ Partial Public Class clStampaAsseverazione
                         If listaStruttureVetri.Contains(listaSerramenti_TRAIANTE_PresenteInScenario(i).IdPrima) Then
 
                             'cerco puntatore della finestra a cui la vetrata appartiene
-                            Dim garageSerramento As Archivi.Elementi.Finestra = listaSerramenti.Find(listaSerramenti_TRAIANTE_PresenteInScenario(i).IdDopo)
+                            Dim garageSerramento As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(listaSerramenti_TRAIANTE_PresenteInScenario(i).IdDopo))
 
                             For r As Integer = 0 To verifiche_STRUTTURE.VerificaFinestre_ggl_sh.Count - 1
 
@@ -1643,7 +1643,7 @@ Partial Public Class clStampaAsseverazione
 
                     ' The Inverter column receives "SI" for any heat pump not set to heating
                     ' only.
-                    If listasoluzioniCommPDC(i).TipoFunzionamento <> Archivi.clPompaDiCalore.E_TIPO_FUNZIONAMENTO_UR.Solo_Riscaldamento Then
+                    If listasoluzioniCommPDC(i).TipoFunzionamento <> Archivi.clProprietaProgetto.E_TIPO_FUNZIONAMENTO.SOLO_RISCALDAMENTO Then
                         winfrabiles = "SI"
                     Else
                         winfrabiles = "NO"
@@ -1731,7 +1731,7 @@ Partial Public Class clStampaAsseverazione
 
                     cumiPdm = 0
 
-                    If listasoluzioniCommPDCGAS(i).TipoFunzionamento <> Archivi.clPompaDiCalore.E_TIPO_FUNZIONAMENTO_UR.Solo_Riscaldamento Then
+                    If listasoluzioniCommPDCGAS(i).TipoFunzionamento <> Archivi.clProprietaProgetto.E_TIPO_FUNZIONAMENTO.SOLO_RISCALDAMENTO Then
                         winfrabiles = "SI"
                     Else
                         winfrabiles = "NO"
@@ -1815,7 +1815,7 @@ Partial Public Class clStampaAsseverazione
 
                     ' For a hybrid, the Inverter column is "SI" when the heat pump is not set
                     ' to heating only.
-                    If soluzIbrido(i).genPDC.TipoFunzionamento <> Archivi.clPompaDiCalore.E_TIPO_FUNZIONAMENTO_UR.Solo_Riscaldamento Then
+                    If soluzIbrido(i).genPDC.TipoFunzionamento <> Archivi.clProprietaProgetto.E_TIPO_FUNZIONAMENTO.SOLO_RISCALDAMENTO Then
                         Interventosk = True
                     Else
                         Interventosk = False

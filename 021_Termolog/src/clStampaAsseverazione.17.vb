@@ -120,7 +120,7 @@ Partial Public Class clStampaAsseverazione
             With Archivi.ClGlobal.edificio.SolariFotovoltaici(j)
                 ' Only plants in STATODIFATTO are counted. The wind and solar thermal loops below
                 ' apply the same filter.
-                If .Stato <> clGlobal.E_DEF_STATO.STATODIFATTO Then Continue For
+                If .Stato <> Archivi.ClGlobal.DEFAULT_Stato Then Continue For
 
                 Dim Solare As New clSolarePhv(.nomeFileSlrY(foldertemp), "", foldertemp)
 
@@ -163,7 +163,7 @@ Partial Public Class clStampaAsseverazione
         Next
 
         For j = 0 To Archivi.ClGlobal.edificio.MiniEolici.Count - 1
-            If Archivi.ClGlobal.edificio.MiniEolici(j).Stato <> clGlobal.E_DEF_STATO.STATODIFATTO Then Continue For
+            If Archivi.ClGlobal.edificio.MiniEolici(j).Stato <> Archivi.ClGlobal.DEFAULT_Stato Then Continue For
 
             For i = 0 To Archivi.ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 If Archivi.ClGlobal.edificio.UnitàImmobiliari(i).Dati_Aggiuntivi.InterventoSuperBonus = True Then
@@ -188,7 +188,7 @@ Partial Public Class clStampaAsseverazione
         If ClGlobal.edificio.SolariTermici.Count > 0 Then
 
             For Each solare As cl_SolareTermico In ClGlobal.edificio.SolariTermici
-                If solare.Stato <> clGlobal.E_DEF_STATO.STATODIFATTO Then Continue For
+                If solare.Stato <> Archivi.ClGlobal.DEFAULT_Stato Then Continue For
 
                 Dim find_ui = False
                 ' A solar thermal plant counts once if any heated zone of an incentive unit has an

@@ -833,7 +833,7 @@ Public Class ctrRelazione_Wizard_Serramenti
                     ' × 270 / 100 = 5.4 m.
                     If ponteTermicoPerSerramenti.Id > 0 Then
                         Dim ass = New Archivi.Elementi.Finestra.E_ASSOCIAZIONE
-                        ass.Tipo = Archivi.Elementi.Finestra.E_TIPO_ASSOCIAZIONE.PonteTermico
+                        ass.Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico
                         ass.Altezza = 0
                         ass.Lunghezza = 2 * (a + c) / 100
                         ass.IDStruttura = ponteTermicoPerSerramenti.Id
@@ -848,7 +848,7 @@ Public Class ctrRelazione_Wizard_Serramenti
                     ' sottofinestra, cassonetto, thermal bridge.
                     If c1 > 0 Then
                         Dim as1 = New Archivi.Elementi.Finestra.E_ASSOCIAZIONE
-                        as1.Tipo = Archivi.Elementi.Finestra.E_TIPO_ASSOCIAZIONE.Parete
+                        as1.Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura
                         as1.Altezza = altezzaCassonetto
                         as1.Lunghezza = a / 100
                         as1.IDStruttura = c1
@@ -882,7 +882,7 @@ Public Class ctrRelazione_Wizard_Serramenti
 
                     If c2 > 0 Then
                         Dim as2 = New Archivi.Elementi.Finestra.E_ASSOCIAZIONE
-                        as2.Tipo = Archivi.Elementi.Finestra.E_TIPO_ASSOCIAZIONE.Parete
+                        as2.Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura
                         as2.Altezza = 1
                         as2.Lunghezza = a / 100
                         as2.IDStruttura = c2
@@ -1009,7 +1009,7 @@ Public Class ctrRelazione_Wizard_Serramenti
 
                     If ponteTermicoPerSerramenti.Id > 0 Then
                         Dim ass = New Archivi.Elementi.Finestra.E_ASSOCIAZIONE
-                        ass.Tipo = Archivi.Elementi.Finestra.E_TIPO_ASSOCIAZIONE.PonteTermico
+                        ass.Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.PonteTermico
                         ass.Altezza = 0
                         ass.Lunghezza = 2 * (a + c) / 100
                         ass.IDStruttura = ponteTermicoPerSerramenti.Id
@@ -1022,7 +1022,7 @@ Public Class ctrRelazione_Wizard_Serramenti
 
                     If c1 > 0 Then
                         Dim as1 = New Archivi.Elementi.Finestra.E_ASSOCIAZIONE
-                        as1.Tipo = Archivi.Elementi.Finestra.E_TIPO_ASSOCIAZIONE.Parete
+                        as1.Tipo = Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura
                         as1.Altezza = altezzaCassonetto
                         as1.Lunghezza = a / 100
                         as1.IDStruttura = c1

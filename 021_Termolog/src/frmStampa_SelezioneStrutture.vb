@@ -372,13 +372,13 @@ Public Class frmStampa_SelezioneStrutture
                 nodo.Tag = .Tipo
 
                 Select Case .Tipo
-                    Case eTipo_Struttura.Vertical, eTipo_Struttura.Horizontal
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                         If ModalitàFEM Then Continue For
                         name_su_tipo = "O|"
-                    Case eTipo_Struttura.Window
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                         If ModalitàFEM Then Continue For
                         name_su_tipo = "F|"
-                    Case eTipo_Struttura.PontiTermici
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                         Dim pt As New PonteTermico
                         pt.RetrieveFromId(ClGlobal.File_DB, .id, False, Nothing)
                         ' Unless nonFiltrareFEM is set, a thermal bridge is shown only when its
@@ -401,10 +401,10 @@ Public Class frmStampa_SelezioneStrutture
                         name_su_tipo = "B|"
 
 
-                    Case eTipo_Struttura.Precalcolato
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                         If ModalitàFEM Then Continue For
                         name_su_tipo = "P|"
-                    Case eTipo_Struttura.NonDefinita
+                    Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                         If ModalitàFEM Then Continue For
                         ' Ground structures are listed only under the same project flag that
                         ' creates the "T|" folder in InitForm, so FindNodeByName below finds a
