@@ -382,7 +382,7 @@ Partial Public Class clStampaAsseverazione
 
                     Case E_CATEGORIA_GENERATORE.MiniEolico
                         'minieolico
-                        Dim generatore As Archivi.clGeneratore_miniEolico = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
+                        Dim generatore As Archivi.clGeneratoreBase_XML = p_ed.CentraliTermiche.Item(i).generatori_XML(j)
 
                         altriGen += 1
                         potenzaAltriGen += generatore.Pn(False, False)

@@ -10,5 +10,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             Me.RowIndex = rowIndex
             Me.ColIndex = colIndex
         End Sub
+
+        ''' <summary>The button that was clicked (Nothing for a plain push-button cell).</summary>
+        Public ReadOnly Property Button As Object
+
+        Public Sub New(rowIndex As Integer, colIndex As Integer, button As Object)
+            Me.New(rowIndex, colIndex)
+            Me.Button = button
+        End Sub
     End Class
 End Namespace
