@@ -404,7 +404,7 @@ Public Class ctrAnalisiVerifiche_Eta
         If InterventoRichiesto() Then Return True
 
         For Each c As cl_CentraleTermica In leCen
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For Each gen As clGeneratoreBase_XML In c.generatori_XML
                 If gen.OggettoIntervento = False Then Continue For
@@ -441,7 +441,7 @@ Public Class ctrAnalisiVerifiche_Eta
 
         For Each c As cl_CentraleTermica In leCen
             ' Loads generator input only when it has not been loaded yet.
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
@@ -481,7 +481,7 @@ Public Class ctrAnalisiVerifiche_Eta
         Dim etaGen As Single = 0
 
         For Each c As cl_CentraleTermica In leCen
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
@@ -950,13 +950,13 @@ Public Class ctrAnalisiVerifiche_Eta
         On Error Resume Next
 
         '       CASO 2: viene mostrato se il GN è una Pompa che alimenta ACS e se l’utente ha compilato Solare termico ACS.
-        For Each solare In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
-            If solare.boolServoW = False Then Continue For
+        For Each solareTermico In ClGlobal.edificio.Get_SolariTermici_Attivi("STATODIFATTO")
+            If solareTermico.boolServoW = False Then Continue For
 
-            Dim c As cl_CentraleTermica = leCen.Find_By_GUID_SI_W(solare.GUID_SI_W, "")
+            Dim c As cl_CentraleTermica = leCen.Find_By_GUID_SI_W(solareTermico.GUID_SI_W, "")
             If c Is Nothing Then Continue For
 
-            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, Nothing)
+            If c.generatori_XML Is Nothing Then c.Carica_INPUT_Generatori(ClGlobal.edificio, prog, folderTemp, connection:=Nothing)
 
             For iGen = 0 To c.generatori_XML.Count - 1
                 With c.generatori_XML(iGen)
@@ -968,7 +968,7 @@ Public Class ctrAnalisiVerifiche_Eta
                     End If
                 End With
             Next
-        Next solare
+        Next solareTermico
 
         Return False
     End Function
