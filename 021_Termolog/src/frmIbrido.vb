@@ -70,7 +70,7 @@ Partial Public Class frmIbrido
             If RadioPompaCompressioneVaporeRisc.Checked OrElse RadioPompaCompressioneVaporeRev.Checked Then
                 Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             Else
-                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             End If
         End Get
     End Property
@@ -93,7 +93,7 @@ Partial Public Class frmIbrido
             If RadioPompaCompressioneVaporeRaff.Checked OrElse RadioPompaCompressioneVaporeRev.Checked Then
                 Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             Else
-                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE
+                Return clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             End If
         End Get
     End Property
@@ -416,12 +416,12 @@ Partial Public Class frmIbrido
 
             Select Case oGen.SistemaGenerazione
                 ' A fossil generator goes only to the heating backup combo.
-                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.GASCOMBUSTIBILEFOSSILE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.GASCOMBUSTIBILEFOSSILE
                     If cmbRisc_IdronicoRisc.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbRisc_IdronicoRisc)
 
                 ' A heat pump is offered to every enabled heat-pump combo. Only the combo whose
                 ' radio is checked accepts it.
-                Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.POMPADICALORE
                     If cmbPDC1Rev.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbPDC1Rev)
                     If cmbPDC2Rev.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbPDC2Rev)
 
@@ -483,10 +483,10 @@ Partial Public Class frmIbrido
         chkPreferiti.Checked = Programma.Get_WizardSoloGeneratoriPreferiti
         chkPreferiti.Tag = ""
 
-        RadioPompaAssorbimentoFuocoDirettoRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
+        RadioPompaAssorbimentoFuocoDirettoRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
         RadioPompaCompressioneVaporeRaff.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C)
 
-        RadioPompaAssorbimentoFuocoDirettoRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
+        RadioPompaAssorbimentoFuocoDirettoRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
         RadioPompaCompressioneVaporeRisc.Text = clGeneratoreBase_XML.DaEnumAStringa_E_CATEGORIA_GENERATORE(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
 
         Strumenti.clStrumenti.InitNumericUpDownAnno(txtAnnoInstallazione)

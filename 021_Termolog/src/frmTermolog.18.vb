@@ -340,7 +340,7 @@ Partial Public Class frmTermolog
             Case E_QUALE_STRUTTURA.E_PONTE
 
                 If Archivio = False Then
-                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE_TERMICO, CInt(Id))
+                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, CInt(Id))
                 End If
 
                 If PonteTermico.isFromAbaco(CInt(Id), nomeDB) Then
@@ -361,7 +361,7 @@ Partial Public Class frmTermolog
 
             Case E_QUALE_STRUTTURA.E_PRECALCOLATA
                 If Archivio = False Then
-                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.PRECALCOLATA, CInt(Id))
+                    utilizzataNellaTabella = DISPERSIONI_UtilizzoLaStrutturaNellaTabella(oggettoDispersioni, clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, CInt(Id))
                 End If
                 Using f As New frm_Precalcolate(Id, Archivio, Me, utilizzataNellaTabella, oggettoDispersioni, E_QUALE_STRUTTURA.E_PARETE, -1, "")
                     f.ShowDialog()
@@ -520,7 +520,7 @@ Partial Public Class frmTermolog
         ApplicationButton1.Tooltip = String.Empty
 
 
-        Tooltip_CreaSuper(SuperTooltip1, ApplicationButton1, ApplicationButton1.Text, "Clicca per visualizzare altri comandi", Nothing)
+        Strumenti.Tooltip.Tooltip_CreaSuper(SuperTooltip1, ApplicationButton1, ApplicationButton1.Text, "Clicca per visualizzare altri comandi", Nothing)
 
         ' Adds the spacing panel to the recent-files panel before the buttons below are set.
         Me.panelExFileRecenti.Controls.Add(Strumenti.RibbonControl.getPanelRecentPadding)

@@ -286,7 +286,7 @@ Partial Public Class frmTermolog
             ' and files the button into one list. When the grouped layout applies and a path
             ' exists, the button goes into a folder instead of the flat list.
             Select Case str.Tipo
-                Case E_TIPO_STRUTTURA.Ponte_termico
+                Case E_TIPO_STRUTTURA.PONTE
                     '===================================================================
                     If elencoStruttureConsigliate IsNot Nothing Then
                         If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA) Then
@@ -454,7 +454,7 @@ Partial Public Class frmTermolog
                             End If
                         ' Opaque doors get no button at all, and Continue For also skips the click
                         ' handler.
-                        Case E_TIPO_OPACA.Porta
+                        Case E_TIPO_OPACA.E_PORTE
                             Continue For
 
                         Case E_TIPO_OPACA.E_PARETE
