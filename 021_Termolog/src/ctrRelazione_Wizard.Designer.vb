@@ -319,7 +319,7 @@ Partial Class ctrRelazione_Wizard
         '
         resources.ApplyResources(Me.CtrIlluminazioneLocale1, "CtrIlluminazioneLocale1")
         Me.CtrIlluminazioneLocale1.BackColor = System.Drawing.Color.White
-        Me.CtrIlluminazioneLocale1.Classificazione = Termolog.Archivi.E_TIPO_EDIFICIO.SCUOLE_INFANZIA
+        Me.CtrIlluminazioneLocale1.Classificazione = Termolog.Archivi.clProgetto.E_CLASSIFICAZIONE.E_7
         Me.CtrIlluminazioneLocale1.Locale = Nothing
         Me.CtrIlluminazioneLocale1.Name = "CtrIlluminazioneLocale1"
         Me.CtrIlluminazioneLocale1.SupLocale = 0R

@@ -66,7 +66,7 @@ Public Class ctrRelazione_Wizard
                 ' The question is asked once per wizard instance, and only while no scale has been
                 ' set. An OK result skips past the drawing page. Any other result clicks btnApri.
                 If chiediImportazioneSfondo And ctrIGSemplificato1.ScalaSettata = False Then
-                    Using frm As New RensaTra.Controlli.LogicalMsgBox(My.Resources.IGs_Vuoi_inserire_una_piantina_, "Si", "No", RensaTra.Controlli.LogicalMsgBox.MSG_BUTTONS.SI_NO)
+                    Using frm As New RensaTra.Controlli.LogicalMsgBox(My.Resources.IGs_Vuoi_inserire_una_piantina_, "Si", "No")
                         If frm.ShowDialog(Me) = DialogResult.OK Then
                             Wizard1.SelectedPageIndex = Wizard1.SelectedPageIndex + 1
                         Else
@@ -645,7 +645,7 @@ Public Class ctrRelazione_Wizard
                             apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
                             apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
-                            apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                            apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                             apporto.writeOnDB(conn, File_DB)
 
@@ -674,7 +674,7 @@ Public Class ctrRelazione_Wizard
                             apporto.OstruzioneEsterna_h = 0 '20132002
 
                             apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
-                            apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                            apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                             apporto.writeOnDB(conn, File_DB)
 
@@ -788,7 +788,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
                                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
-                                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                 apporto.writeOnDB(conn, File_DB)
                             End If
 
@@ -813,7 +813,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.OstruzioneEsterna_h = 0 '20132002
 
                                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
-                                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                 apporto.writeOnDB(conn, File_DB)
                             End If
 
@@ -839,7 +839,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.AggettoVerticale_d = agg.AggettoVerticale_d
 
                                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.aggettoVerticaleDx
-                                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                                 apporto.writeOnDB(conn, File_DB)
 
@@ -861,7 +861,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.AggettoVerticale_d = agg.AggettoVerticale_d
 
                                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.aggettoVerticaleSx
-                                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                                 apporto.writeOnDB(conn, File_DB)
                             End If
@@ -935,7 +935,7 @@ Public Class ctrRelazione_Wizard
                                                 apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
                                                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
-                                                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                                                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                                 apporto.writeOnDB(conn, File_DB)
                                             End If
 
@@ -957,7 +957,7 @@ Public Class ctrRelazione_Wizard
                                                 apporto.OstruzioneEsterna_d = 0 '20132002
                                                 apporto.OstruzioneEsterna_h = 0 '20132002
                                                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
-                                                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                                                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                                 apporto.writeOnDB(conn, File_DB)
                                             End If
 
@@ -1157,7 +1157,7 @@ Public Class ctrRelazione_Wizard
                 apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
-                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 apporto.writeOnDB(conn, File_DB)
                 jp.GUIDApporti = apporto.GUIDApporti
             End If
@@ -1176,7 +1176,7 @@ Public Class ctrRelazione_Wizard
                 apporto.OstruzioneEsterna_d = 0 '20132002
                 apporto.OstruzioneEsterna_h = 0 '20132002
                 apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
-                apporto.TipoStruttura = Archivi.TIPO_STRUTTURA.parete
+                apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 apporto.writeOnDB(conn, File_DB)
             End If
 
@@ -1735,7 +1735,7 @@ Public Class ctrRelazione_Wizard
             If CtrRelazione_Wizard_ZNC1.cmbPorta.SelectedIndex = 0 Then
 
                 If CtrRelazione_Wizard_ZNC1.cmbDirezionePorta.SelectedIndex = 0 Then
-                    Using frm As New LogicalMsgBox("La porta di ingresso disperdente verso esterno non può avere direzione ""-""", RensaTra.Controlli.LogicalMsgBox.MSG_BUTTONS.SI_NO)
+                    Using frm As New LogicalMsgBox("La porta di ingresso disperdente verso esterno non può avere direzione ""-""", RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.YESNO)
                         frm.SoloOk()
                         frm.ShowDialog(Me)
                     End Using
@@ -1744,7 +1744,7 @@ Public Class ctrRelazione_Wizard
                 End If
 
                 If clGlobal.prog.Wizard.L(CtrRelazione_Wizard_ZNC1.cmbDirezionePorta.SelectedIndex - 1) = 0 Then
-                    Using frm As New LogicalMsgBox("La direzione della porta non corrisponde a nessuna direzione delle pareti inserite", RensaTra.Controlli.LogicalMsgBox.MSG_BUTTONS.SI_NO)
+                    Using frm As New LogicalMsgBox("La direzione della porta non corrisponde a nessuna direzione delle pareti inserite", RensaTra.Controlli.LogicalMsgBox.E_TipoBottoni.YESNO)
                         frm.SoloOk()
                         frm.ShowDialog(Me)
                     End Using
