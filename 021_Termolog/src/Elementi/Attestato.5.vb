@@ -523,7 +523,7 @@ Partial Public Class Attestato
                                     d4 = generatori(idx_G).Pn(False, False)
                                     EnElRinnovabiliBio.Add(d4)
 
-                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Biomasse_Solide, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Cogenerazione_Trigenerazione
+                                Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                                     '26/05/2021 -. CODICE AGGIUNTO
                                     If DettagliImpianto.CentraliTermiche.Find(CT.GUID).generatori_CALCOLO(idx_G).outH.Qos_POMPE_Primario_Stagionale_ren <> 0 OrElse DettagliImpianto.CentraliTermiche.Find(CT.GUID).generatori_CALCOLO(idx_G).outW.Qos_POMPE_Primario_Stagionale_ren <> 0 Then
 
@@ -1334,13 +1334,13 @@ Partial Public Class Attestato
 
 
                         Select Case CType(risultati_2013, clCertificazione_OUTPUT).Certificazione_Legge90.Indicatore_Fabbricato_Inverno
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_ALTA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                                 sFile = INPUT_nomefileImmagine_Qualita_ALTA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_MEDIA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                                 sFile = INPUT_nomefileImmagine_Qualita_MEDIA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_BASSA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                                 sFile = INPUT_nomefileImmagine_Qualita_BASSA()
                             Case Else
 
@@ -1385,13 +1385,13 @@ Partial Public Class Attestato
                         Dim sFileTemp As String = ""
 
                         Select Case CType(risultati_2013, clCertificazione_OUTPUT).Certificazione_Legge90.Indicatore_Fabbricato_Estate
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_ALTA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Alto
                                 sFile = INPUT_nomefileImmagine_Qualita_ALTA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_MEDIA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Medio
                                 sFile = INPUT_nomefileImmagine_Qualita_MEDIA()
 
-                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Qualita_BASSA
+                            Case clCertificazione_Immagini_Legge90.E_INDICATORE_PRESTAZIONI_ENERGETICHE.Basso
                                 sFile = INPUT_nomefileImmagine_Qualita_BASSA()
                             Case Else
                                 'nada altrimenti rimane l'immagine segnaposto stampata dal template
