@@ -268,7 +268,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 contenuto_xml = File.ReadAllText(path_temp_file_xml)
                 tipoElemento = "COMBUSTIBILE"
                 Dim percorso = Path.Combine(Programma.Folder_Immagini(), "combustibile.bmp")
-                My.Resources.Resources.gasolio.Save(percorso)
+                Archivi.My.Resources.gasolio.Save(percorso)
                 immagine = percorso
                 categoria = "Combustibili"
 

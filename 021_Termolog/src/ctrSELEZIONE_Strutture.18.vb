@@ -93,7 +93,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     ' Box and under-window associations are told apart by Sopra, not by Tipo.
                     ' Sopra true is shown as the box and false as the under-window part. If
                     ' several exist, the last one wins.
-                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata
+                    Case Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Struttura, _
+                         Archivi.Elementi.Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata
                         If finestra.Finestre_Associazioni(n).Sopra Then
                             assocCassonetto = finestra.Finestre_Associazioni(n)
                         ElseIf Not finestra.Finestre_Associazioni(n).Sopra Then

@@ -5,7 +5,7 @@ Namespace Syncfusion.Windows.Forms.Tools
 
         ' the header the designer gives the navigator (its font); this stand-in draws no header row
         Public Class HeaderCollection
-            Public Property Font As System.Drawing.Font
+            Inherits NavigationHeader
         End Class
 
         Private ReadOnly _items As New ItemCollection(Me)
@@ -62,6 +62,14 @@ Namespace Syncfusion.Windows.Forms.Tools
                 ' docked to the top, the last control added goes first: keep the list order
                 _owner.Controls.SetChildIndex(item, 0)
             End Sub
+        End Class
+
+        ' named by 021 (results tables): the width of the border (kept as set)
+        Public Property BorderThickness As Integer
+
+        ' the header's settings (the designer casts its HeaderCollection to this to set the font)
+        Public Class NavigationHeader
+            Public Property Font As System.Drawing.Font
         End Class
     End Class
 End Namespace
