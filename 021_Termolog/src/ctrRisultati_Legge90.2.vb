@@ -30,16 +30,16 @@ Partial Public Class ctrRisultati_Legge90
     'Aggiunte nuove variabili
     Public GUID_Certificazione_IndiciDiPrestazione As String = ""
 
-    Private paginaAttuale As Integer = 0
+    Friend paginaAttuale As Integer = 0
 
     ''' <summary>
     ''' Page numbers start at 0, and each page lists this many units.
     ''' </summary>
-    Private uiPerPagina As Integer = 10 'pagina 0 = prima pagina
+    Friend uiPerPagina As Integer = 10 'pagina 0 = prima pagina
 
-    Private numRisultati As Integer = 0
+    Friend numRisultati As Integer = 0
 
-    Private soloUnaUI As Boolean = False
+    Friend soloUnaUI As Boolean = False
 
     'Fine aggiunte nuove variabili
 

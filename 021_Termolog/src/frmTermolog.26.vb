@@ -408,8 +408,8 @@ Partial Public Class frmTermolog
         If Archivi.ClGlobal.prog.SuperBonusProgettista AndAlso Not Archivi.ClGlobal.prog.Permetto_CalcoloRegionale Then
             CreaRisultatiEdificio()
 
-            Dim fileRis As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID)
-            Dim fileRis90 As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "VERIFICHE")
+            Dim fileRis As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
+            Dim fileRis90 As String = Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(Archivi.ClGlobal.folderTemp, Archivi.ClGlobal.edificio.GUID, False, False, False, False, "VERIFICHE", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
             ' The copy is made only when the source file exists. Otherwise any earlier VERIFICHE
             ' file stays as it was.

@@ -17,7 +17,7 @@ Imports System.Xml.XPath
 Partial Public Class frmTermolog
     Inherits DevComponents.DotNetBar.RibbonForm
 
-    Private Shared Sub CreaRisultatiEdificio(apeconvenevlarix As Boolean, scenario As Boolean, _GUID_SCENARIO_ As String)
+    Private Shared Sub CreaRisultatiEdificio(Optional apeconvenevlarix As Boolean = False, Optional scenario As Boolean = False, Optional _GUID_SCENARIO_ As String = "")
         ' Every failing statement below is skipped and the next one runs. A missing XML file, a
         ' failed copy or a failed load leaves the affected values as they were, and the sub still
         ' goes on to save.

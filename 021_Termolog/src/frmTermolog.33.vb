@@ -68,7 +68,7 @@ Partial Public Class frmTermolog
             ' defaults, and each is loaded from its XML before any property is read. The GUID
             ' filter comes only after loading, so every listed certificate is loaded even when
             ' only one is displayed.
-            certificazione_output = New clCertificazione_OUTPUT("", FolderTemp, id_certificazione_calcolato, ConMarkers:=False, ConHTML:=False, NO_verificaVersioneProgramma:=False, ConStima:=False, GUID_ASSEGNATO:=GUID_scenario, COSACALCOLO:=parConty)
+            certificazione_output = New clCertificazione_OUTPUT("", FolderTemp, id_certificazione_calcolato, False, False, GUID_scenario <> "", False, GUID_scenario, parConty)
             certificazione_output.CaricaDaXML()
 
             If Not certificazione_output Is Nothing Then
