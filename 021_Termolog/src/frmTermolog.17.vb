@@ -276,7 +276,7 @@ Partial Public Class frmTermolog
         RibbonBarStampa_StampeACE.Update()
         RibbonBarStampa_StampeACE.RecalcLayout()
 
-        ctrHOME_Stampa1.Location = New Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
+        ctrHOME_Stampa1.Location = New System.Drawing.Point(5, RibbonControl1.Height + PanelWizard_Top.Height + 1)
         ctrHOME_Stampa1.BringToFront()
         ctrHOME_Stampa1.Visible = True
         System.Windows.Forms.Application.DoEvents()

@@ -153,7 +153,7 @@ Partial Public Class frmTermolog
             ' Scales the icon to the Superbonus button's image height so both buttons line up.
             ' This needs the image that InitButton set on the Superbonus button, so it must stay
             ' after that call.
-            Dim Buon_CreaAPE As Bitmap = Immagini.Ridimensiona(Wizard.clIntervento.ImmagineIntervento(Wizard.TipoIntervento.Riqualificazione), butStampe_Superbonus.Image.Height)
+            Dim Buon_CreaAPE As Bitmap = Immagini.Ridimensiona(Strumenti.Wizard.clIntervento.ImmagineIntervento(Strumenti.Wizard.TipoIntervento.Riqualificazione), butStampe_Superbonus.Image.Height)
             btnStampa_CreaAPE = creaPulsante("APE finale", "btnStampa_CreaAPE", Buon_CreaAPE, False, True, String.Empty, RibbonBarStampa_Superbonus, -1)
 
             AddHandler btnStampa_CreaAPE.Click, AddressOf btnStampa_Superbonus_CreaAPE_Click

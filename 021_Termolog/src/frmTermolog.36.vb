@@ -93,7 +93,7 @@ Partial Public Class frmTermolog
             If Not ctrHOME_datiGenerali1.Registra(False) Then Exit Sub
         End If
 
-        Dim frm = New frm_Comune(progettoCorrente.Comune)
+        Dim frm = New ArchiviUI.Comune.frm_Comune(progettoCorrente.Comune)
         frm.MotoreOrario = getMotoreH()
 
         If frm.ShowDialog(Me) = DialogResult.OK Then

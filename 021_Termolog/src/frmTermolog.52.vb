@@ -606,7 +606,7 @@ Partial Public Class frmTermolog
         ' place when they are written.
         progettoCorrente.Decreto = Decreto_salvato
 
-        Me.ctrConfronta1.Scenari_Salva()
+        Me.ctrConfronta1.Scenari_Salva(True)
 
         'se non è emilia rimette a posto la forma
 
