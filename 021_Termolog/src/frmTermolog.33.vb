@@ -2054,7 +2054,7 @@ Partial Public Class frmTermolog
                     ' The loop keeps going after the first match without changing the result. Once
                     ' any heating generator sets STOP_VERIFICA, the hot-water plants are not
                     ' examined.
-                    For Each item In certificazione_output.CentraliTermiche_H
+                    For Each item As cl_CentraleTermica In certificazione_output.CentraliTermiche_H
 
                         If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
                             'generatore che utilizzano qualsiasi FER
@@ -2064,7 +2064,7 @@ Partial Public Class frmTermolog
                     Next
 
                     If Not STOP_VERIFICA Then
-                        For Each item In certificazione_output.CentraliTermiche_W
+                        For Each item As cl_CentraleTermica In certificazione_output.CentraliTermiche_W
 
                             If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
                                 'generatore che utilizzano qualsiasi FER

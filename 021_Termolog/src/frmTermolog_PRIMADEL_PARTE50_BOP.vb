@@ -375,7 +375,7 @@ Partial Public Class frmTermolog
 		' Enablement is checked again after the prompt, so printing goes on only if the package is
 		' now enabled.
 		If Abilitazione.AbilitatoCertificatore(True) = False Then
-			If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto() Then
+			If Programma.MessaggioGOPRO_MancaAbilitazionePacchetto(Abilitazione.E_BUNDLE.APE_L10) Then
 				If Abilitazione.AbilitatoCertificatore(True) = False Then Exit Sub
 			Else
 				Exit Sub

@@ -403,7 +403,7 @@ Partial Public Class frmTermolog
         If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             'Scrivo su db
-            frmX.Aggetto.WriteOnDB(, Programma.Nome_dbRelazioneCorrente(FolderTemp))
+            frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp))
             CtrDispersioni1.AggiornaElencoStrutture()
             '-----------------
 
@@ -438,13 +438,13 @@ Partial Public Class frmTermolog
 
         Dim Temp As New clAggetto
         'Leggo da db
-        Temp.readFromDB(, Programma.Nome_dbRelazioneCorrente(FolderTemp), _idZ)
+        Temp.readFromDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp), _idZ)
 
         Dim frmX As New frm_Aggetto(progettoCorrente, Programma.Nome_dbRelazioneCorrente(FolderTemp), Temp)
         If frmX.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             'Scrivo su db
-            frmX.Aggetto.WriteOnDB(, Programma.Nome_dbRelazioneCorrente(FolderTemp))
+            frmX.Aggetto.WriteOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp))
             CtrDispersioni1.AggiornaElencoStrutture()
             '-----------------
 
@@ -614,7 +614,7 @@ Partial Public Class frmTermolog
                             LocTmp.VolumeNetto = .VNetto
                             ' The activity type follows the zone's classification.
                             LocTmp.Setta_TipoAttivita_Rispetto_Classificazione_ZR(.Classificazione)
-                            LocTmp.writeOnDB(, Programma.Nome_dbRelazioneCorrente(FolderTemp), .id)
+                            LocTmp.writeOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(FolderTemp), .id)
                             ControllaModificheZone = True
                         End If
                     End If
