@@ -1,5 +1,5 @@
 ' Comune's flags of the municipality table (columns EventoSismico, Montano, Infrazione, Biomassa) read from the general
-' archive and written into the report's own copy of the row: the main window's check on opening a report
+' archive and written into the report's own copy of the row (Montano/SoggettoAdInfrazione: Comune.S6_F6b.vb): the main window's check on opening a report
 ' (021 frmTermolog.8) calls these to bring the report in line with the archive. Session 6, G1.
 Imports System.Data.SqlServerCe
 Imports TERMOLOG.Archivi.ArchivioGenerale
@@ -7,31 +7,6 @@ Imports TERMOLOG.Strumenti
 
 Namespace Elementi
     Partial Public Class Comune
-
-        ''' <summary>The Montano column: mountain municipality.</summary>
-        Public Property Montano As Boolean
-            Get
-                Return FlagDaRiga(altriCampi, "Montano")
-            End Get
-            Set(value As Boolean)
-                altriCampi("Montano") = value
-            End Set
-        End Property
-
-        ''' <summary>The Infrazione column: municipality under an infringement procedure.</summary>
-        Public Property SoggettoAdInfrazione As Boolean
-            Get
-                Return FlagDaRiga(altriCampi, "Infrazione")
-            End Get
-            Set(value As Boolean)
-                altriCampi("Infrazione") = value
-            End Set
-        End Property
-
-        Private Shared Function FlagDaRiga(ByVal campi As Dictionary(Of String, Object), ByVal colonna As String) As Boolean
-            If Not campi.ContainsKey(colonna) OrElse IsDBNull(campi(colonna)) Then Return False
-            Return CInt(campi(colonna)) <> 0
-        End Function
 
         Private Shared Function ValoreColonna(ByVal nomeComune As String, ByVal colonna As String, ByVal nomeDB As String) As Integer
             Dim riga As DataRow = DAComune.GetComuneFromNome(nomeDB, nomeComune)
