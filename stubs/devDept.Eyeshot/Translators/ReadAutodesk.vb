@@ -11,5 +11,9 @@ Namespace devDept.Eyeshot.Translators
 
         Public Sub DoWork()
         End Sub
+
+        ''' <summary>The translator's exit hook (the host calls it on closing): the stand-in holds no native reader to release.</summary>
+        Public Shared Sub OnApplicationExit(sender As Object, e As EventArgs)
+        End Sub
     End Class
 End Namespace
