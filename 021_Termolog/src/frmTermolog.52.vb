@@ -536,7 +536,7 @@ Partial Public Class frmTermolog
         ' This flag is True only while the calculation runs and is cleared right after it.
         usaAnagraficheFakeCENED = True
 
-        CtrHOME_Risultati_CalcoloTutto(Tutto:=False, EanchePostOperam:=True)
+        CtrHOME_Risultati_CalcoloTutto(calcoloPerSuperBonus:=True)
 
         usaAnagraficheFakeCENED = False
 
