@@ -263,7 +263,7 @@ Partial Public Class ctrTabConfronta
 
                                 CopertureCariche.Add(BtrSost.IDZona,
                                                      New Tuple(Of Double, Double)(BtrSost.Btr_x_input,
-                                                                                  ClGlobal.prog.IstanzaProprieta.get_ZoneNon(BtrSost.IDZona).
+                                                                                  ClGlobal.prog.IstanzaProprieta.ZoneNon(BtrSost.IDZona).
                                                                                       btrxZNR))
 
                             Next
@@ -613,8 +613,8 @@ Partial Public Class ctrTabConfronta
         ' The label reads "unit name - zone name". If either lookup fails, the label keeps its
         ' previous text.
         Dim identZona = String.Format("{0} - {1}", ClGlobal.edificio.UnitàImmobiliari.Find(
-        ClGlobal.prog.IstanzaProprieta.get_Zone(idZona).GUIDUI_ZR).Nome,
-        ClGlobal.prog.IstanzaProprieta.get_Zone(idZona).Nome)
+        ClGlobal.prog.IstanzaProprieta.Zone(idZona).GUIDUI_ZR).Nome,
+        ClGlobal.prog.IstanzaProprieta.Zone(idZona).Nome)
 
         StepProgress.LabelStato.Text = My.Resources.Resources.Calcolo_in_corso & identZona
         StepProgress.Progress.Maximum = MotoreOrario.HoursCount

@@ -946,7 +946,7 @@ Friend Class ctrSostituzione
                 Dim ListaCombo As New List(Of Strumenti.clElementoComboZona)
                 If ClGlobal.prog.IstanzaProprieta.gb_numZoneNon > 0 Then
                     For nz As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZoneNon
-                        Dim Item As Archivi.clProprietaProgetto.TIPO_ZONE = ClGlobal.prog.IstanzaProprieta.gb_ZoneNon.Item(nz)
+                        Dim Item As Archivi.clProprietaProgetto.TIPO_ZONE = ClGlobal.prog.IstanzaProprieta.gb_ZoneNon(nz)
                         'verifica se è necessario mostrare l'ambiente confinante
                         If Item.TipoZNR = 0 AndAlso versoCorrente = ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE Then
                             ListaCombo.Add(New Strumenti.clElementoComboZona(Item.id, Item.Nome))

@@ -969,7 +969,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
         Dim val As Archivi.Solare.clSolarePhv = Nothing
 
         For Each slr As Archivi.cl_SolareFotovoltaico In pannelli
-            If GUID_UI = ClGlobal.edificio.GUID OrElse slr.get_ServeUI(GUID_UI) Then
+            If GUID_UI = ClGlobal.edificio.GUID OrElse slr.ServeUI(GUID_UI) Then
                 val = SolarePhv(slr.GUID)
             End If
         Next
