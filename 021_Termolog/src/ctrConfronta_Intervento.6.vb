@@ -138,7 +138,7 @@ Partial Public Class ctrConfronta_Intervento
         On Error Resume Next
         Dim file_DB As String = ClGlobal.File_DB
         If SimulaCmbTipo() = E_CMBTIPO.Serramento Then
-            Using frm1 As New frm_FinestraNew(False, id, edificio, prog, Me.ParentForm, False, folderTemp)
+            Using frm1 As New frm_FinestraNew(False, id, edificio, prog, Me.ParentForm, False, folderTemp, Nothing)
                 frm1.ModalitàVeloce = True
                 frm1.DevoMigliorare = duplica
                 frm1.ShowDialog()
@@ -173,7 +173,7 @@ Partial Public Class ctrConfronta_Intervento
                         tipoStru = "Soffitto"
                     Case E_CMBTIPO.Porta
                 End Select
-                Using frm1 As New frm_Progetta(folderTemp, id, tipoStru, file_DB, prog, Me.ParentForm, False)
+                Using frm1 As New frm_Progetta(folderTemp, id, tipoStru, file_DB, prog, Me.ParentForm, False, Nothing)
                     frm1.ModalitàVeloce = True
                     frm1.DevoMigliorare = duplica
 
@@ -189,7 +189,7 @@ Partial Public Class ctrConfronta_Intervento
                                                    False,
                                                    Me.ParentForm,
                                                    False,
-                                                   , TERMOLOG.frmTermolog.E_QUALE_STRUTTURA.E_PARETE)
+                                                   Nothing, TERMOLOG.frmTermolog.E_QUALE_STRUTTURA.E_PARETE)
                     frm1.DevoMigliorare = duplica
 
                     frm1.ShowDialog()
