@@ -32,7 +32,7 @@ Partial Public Class ctrTabConfronta
         ' Set in both modes; the output file names below are built from this GUID.
         pGUID_SCENARIO_2013 = pScenarioSelezionatoDallUtente.GUID
 
-        Dim cf As New Archivi.clCertificazione_OUTPUT("", pFoldertemp, GUID_Selezionata, False, False, QuestoEilCalcolo_ScenarioMIGLIORATO, False, pGUID_SCENARIO_2013)
+        Dim cf As New Archivi.clCertificazione_OUTPUT("", pFoldertemp, GUID_Selezionata, False, False, QuestoEilCalcolo_ScenarioMIGLIORATO, False, pGUID_SCENARIO_2013, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
 
         ' Clears output XML from an earlier run before new output is written.
         cf.CancellaXML()
@@ -356,7 +356,7 @@ Partial Public Class ctrTabConfronta
                 ' The current-state XML is copied, overwriting, to the name built without a
                 ' scenario GUID, and the calculation report to the SDF_ key. This keeps the
                 ' current-state output apart from the scenario output.
-                File.Copy(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, FormCed.GUIDUI, False, False, False, Me.Diagnosi, pGUID_SCENARIO_2013), Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, FormCed.GUIDUI, False, False, False, Me.Diagnosi, ""), True)
+                File.Copy(Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, FormCed.GUIDUI, False, False, False, Me.Diagnosi, pGUID_SCENARIO_2013, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO), Archivi.clCertificazione_OUTPUT.RecuperaNomeXML(pFoldertemp, FormCed.GUIDUI, False, False, False, Me.Diagnosi, "", Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO), True)
                 File.Copy(ClCENED_Plus_2_0.FileXML_RELCALCOLO(FormCed.GUIDUI), ClCENED_Plus_2_0.FileXML_RELCALCOLO("SDF_" & FormCed.GUIDUI), True)
             End If
 

@@ -196,7 +196,7 @@ Public Class ctrAnalisiVerifiche_Base
 
         Dim inv As clInvolucro = Nothing
         If soloBtrx Then
-            inv = CalcolaInvolucro_Btrx(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
+            inv = CalcolaInvolucro_Btrx(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing, Nothing)
         Else
             inv = CalcolaInvolucro(ClGlobal.edificio.GUID, ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp)
         End If
