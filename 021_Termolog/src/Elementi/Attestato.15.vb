@@ -127,21 +127,11 @@ Partial Public Class Attestato
                     generatore.SalvaXML(genTabella.GUID_GEN)
 
                 Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_MINI_EOLICO
-                    Dim generatore As TERMOLOG.Archivi.clGeneratore_miniEolico
-                    generatore = New Archivi.clGeneratore_miniEolico(Archivi.ClGlobal.folderTemp,
-                                        genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.RISCALDAMENTO)
-                    generatore.CaricaDaXML(genTabella.GUID_GEN, genTabella.GUID_CEN)
-                    If genTabella.annoInstallazione.Trim <> "" Then
+                    ' mini-wind units are kept in Edificio.MiniEolici (cl_MiniEolico): no central, no register code
+                    Dim generatore As Archivi.cl_MiniEolico = Archivi.ClGlobal.edificio.MiniEolici.Find(genTabella.GUID_GEN)
+                    If Not IsNothing(generatore) AndAlso genTabella.annoInstallazione.Trim <> "" Then
                         generatore.AnnoInstallazione = CInt(genTabella.annoInstallazione)
                     End If
-                    If genTabella.annoManutenzione.Trim <> "" Then
-                        generatore.AnnoManutenzione = CInt(genTabella.annoManutenzione)
-                    End If
-                    If Not ignoraCodiceCatasto Then
-                        generatore.CodiceCatastoRegionaleImpiantiTermici = genTabella.codiceCatasto
-                    End If
-                    generatore.boolUtilizzaPerAPE = genTabella.checked
-                    generatore.SalvaXML(genTabella.GUID_GEN)
 
             End Select
         Catch ex As Exception
