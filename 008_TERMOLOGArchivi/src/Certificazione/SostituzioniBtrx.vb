@@ -4,7 +4,7 @@ Namespace Certificazione
     ''' Rappresenta la sostituzione delle schermature solari
     ''' </summary>
     ''' <remarks></remarks>
-    Public Class SostituzioneSchermatura
+    Partial Public Class SostituzioneSchermatura
         Implements ICloneable
 
 #Region "Proprità"
