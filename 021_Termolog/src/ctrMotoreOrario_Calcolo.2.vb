@@ -60,7 +60,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
     Friend QH_nd(11) As Double
     Friend QC_nd(11) As Double
 
-    Dim IgnoraEventiMotore As Boolean = False
+    Friend IgnoraEventiMotore As Boolean = False
 #End Region
 
 #Region "Evento condiviso con i grafici"

@@ -68,7 +68,7 @@ Partial Public Class frmTermolog
             ' defaults, and each is loaded from its XML before any property is read. The GUID
             ' filter comes only after loading, so every listed certificate is loaded even when
             ' only one is displayed.
-            certificazione_output = New clCertificazione_OUTPUT("", FolderTemp, id_certificazione_calcolato, ConMarkers:=False, ConHTML:=False, NO_verificaVersioneProgramma:=False, ConStima:=False, GUID_ASSEGNATO:=GUID_scenario, COSACALCOLO:=parConty)
+            certificazione_output = New clCertificazione_OUTPUT("", FolderTemp, id_certificazione_calcolato, False, False, GUID_scenario <> "", False, GUID_scenario, parConty)
             certificazione_output.CaricaDaXML()
 
             If Not certificazione_output Is Nothing Then
@@ -2054,7 +2054,7 @@ Partial Public Class frmTermolog
                     ' The loop keeps going after the first match without changing the result. Once
                     ' any heating generator sets STOP_VERIFICA, the hot-water plants are not
                     ' examined.
-                    For Each item In certificazione_output.CentraliTermiche_H
+                    For Each item As cl_CentraleTermica In certificazione_output.CentraliTermiche_H
 
                         If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
                             'generatore che utilizzano qualsiasi FER
@@ -2064,7 +2064,7 @@ Partial Public Class frmTermolog
                     Next
 
                     If Not STOP_VERIFICA Then
-                        For Each item In certificazione_output.CentraliTermiche_W
+                        For Each item As cl_CentraleTermica In certificazione_output.CentraliTermiche_W
 
                             If item.generatori_DB.UsoCategoria(clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA) Then
                                 'generatore che utilizzano qualsiasi FER

@@ -1,32 +1,7 @@
 Namespace Certificazione
 
-    ' The codes of the shading replacement's Integer fields, in the order of the choice lists that fill
-    ' them (ctrConfronta_Schermature), as the sworn-statement prints name them.
-    Partial Public Class SostituzioneSchermatura
-        Public Enum E_TIP_SCHERMATURA
-            E_ST_TENDA = 0
-            E_ST_TENDA_AVVOLGIBILE = 1
-            E_ST_TENDA_VENEZIANA = 2
-            E_ST_PERSIANE = 3
-            E_ST_FRANGISOLE_A_LAMELLE_ORIZZONTALI_O_VERTICALI = 4
-            E_ST_TAPPARELE = 5
-        End Enum
-
-        Public Enum E_POS_SCHERMATURE_TENDA
-            E_ST_TENDA_INTERNA = 0
-            E_ST_TENDA_ESTERNA = 1
-        End Enum
-
-        Public Enum E_POS_SCHERMATURE
-            E_ST_SCHERMATURA_ESTERNA = 0
-            E_ST_SCHERMATURA_INTERNA = 1
-            E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_NON_VENTILATA = 2
-            E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_VENTILATA_E_PRESA_DARIA_DALLESTERNO = 3
-            E_ST_SCHERMATURA_INTEGRATA_CON_INTERCAPEDINE_VENTILATA_E_PRESA_DARIA_DALLINTERNO = 4
-        End Enum
-    End Class
-
-    ' The same codes under the names the Superbonus print uses (SostituzioneSchermatura.TipoSchermatura).
+    ' The codes of SostituzioneSchermatura.TipoSchermatura under the names the Superbonus print uses (as E_TIP_SCHERMATURA,
+    ' in the order of ctrConfronta_Schermature's choice list).
     Public Enum TipoSchermatura
         Tenda = 0
         TendaAvvolgibile = 1
