@@ -62,10 +62,10 @@ Partial Public Class clStampaAsseverazione
             ' is solaio. Only entries of type sostituzione qualify. Anything else falls to the
             ' pavimento branch below or is ignored.
             If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.sostituzione AndAlso
-                (Not (sost.TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.parete AndAlso
+                (Not (sost.TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE AndAlso
                  sost.TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.tetto AndAlso
-                 sost.TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.copertura) OrElse
-                 sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solaio) Then
+                 sost.TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA) OrElse
+                 sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO) Then
 
 
                 Dim sup_elem_del_rif As Double
@@ -107,20 +107,20 @@ Partial Public Class clStampaAsseverazione
                 singola.posizioneIsolante = tempOpaca.InsufflaggioToString(True)
 
                 Select Case sost.TipoStruttura
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.parete
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
                         listaoasostruttanteparete.Add(singola)
                         sommasupparete += sup_elem_del_rif
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.tetto, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.copertura
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.tetto, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA
                         listaotrasostruttanteparete.Add(singola)
                         sommasuptetto += sup_elem_del_rif
-                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.solaio
+                    Case Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO
                         listaootrasostruttantepavim.Add(singola)
                         sommasupverticale += sup_elem_del_rif
                 End Select
 
 
                 isempiu30000 += sost.Area
-            ElseIf sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.pavimento Then
+            ElseIf sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO Then
 
                 ' Floors are collected whatever the replacement type, because this branch only
                 ' tests TipoStruttura. The pavimento element is read to find which opaque
@@ -206,7 +206,7 @@ Partial Public Class clStampaAsseverazione
                             If Not listaStruttureEdificio3.Contains(disp.IDStruttura) Then listaStruttureEdificio3.Add(disp.IDStruttura)
                         Case (Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.VENTILAZIONE_MECCANICA)
                         Case (Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.GRUPPO_VETRO)
-                        Case (Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.TRASPARENTE)
+                        Case (Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA)
                     End Select
 
                     ' This runs outside the Select Case, so ventilazionemeccanicaa holds every
@@ -501,14 +501,14 @@ Partial Public Class clStampaAsseverazione
             If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.sostituzione Then
                 ' Windows must appear among this unit's glazing dispersions. Zanzariera
                 ' entries are matched against the ids collected for TETTO dispersions.
-                If (sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.finestra AndAlso listaStruttureVetri.Contains(sost.IdPrima)) OrElse
+                If (sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA AndAlso listaStruttureVetri.Contains(sost.IdPrima)) OrElse
                       (sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.zanzariera AndAlso listaStruttureEdificio4.Contains(sost.IdPrima)) Then
 
                     listaSerramenti_TRAIANTE_PresenteInScenario.Add(sost)
                     costoSerramentiTrainanti += sost.Area
                     dammiScenari(pScenarioSelezionatoDallUtente, sost, listaSchermature_PresenteInScenario_maNoFinestre)
 
-                    If sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.finestra Then
+                    If sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                         supSerramentiTrainanti += dammiSuperficie(sost.IdPrima, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, zoneriscaldate, ui.GUID)
                     End If
                     If sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.zanzariera Then
@@ -520,10 +520,10 @@ Partial Public Class clStampaAsseverazione
                 End If
             End If
 
-            If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.schermatura Then
+            If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE Then
                 costoSchermature += sost.CostoOutput
             End If
-            If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.chiusura Then
+            If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA Then
                 costoSchermature += sost.CostoOutput
             End If
         Next
@@ -549,7 +549,7 @@ Partial Public Class clStampaAsseverazione
             array_data_source.Add(element)
 
             For Each sost As Archivi.Certificazione.Sostituzione In listaSerramenti_TRAIANTE_PresenteInScenario
-                If sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.finestra Then
+                If sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
 
                     Dim serraLeftPrima As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(sost.IdPrima))
                     Dim serraLeftDopo As Archivi.Elementi.Finestra = listaSerramenti.Find(CInt(sost.IdDopo))
@@ -575,7 +575,7 @@ Partial Public Class clStampaAsseverazione
                     If serraLeftDopo.primoTelaio.UNI_10077 Then
 
                         Select Case serraLeftDopo.primoTelaio.indexMateriale
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                                 telaioprima = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaioprima = "PVC"
@@ -591,7 +591,7 @@ Partial Public Class clStampaAsseverazione
                         End Select
                     Else
                         Select Case serraLeftDopo.primoTelaio.indexMateriale
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                                 telaioprima = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaioprima = "PVC"
@@ -609,7 +609,7 @@ Partial Public Class clStampaAsseverazione
 
                     If serraLeftPrima.primoTelaio.UNI_10077 Then
                         Select Case serraLeftPrima.primoTelaio.indexMateriale
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaiopost = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno_alluminio, Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
@@ -624,7 +624,7 @@ Partial Public Class clStampaAsseverazione
                         End Select
                     Else
                         Select Case serraLeftPrima.primoTelaio.indexMateriale
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaiopost = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno_alluminio
@@ -643,7 +643,7 @@ Partial Public Class clStampaAsseverazione
                     ' Both low-emissivity types print "A bassa emissione", and vuoto_normale
                     ' prints "Doppio". Types not listed leave the label empty.
                     Select Case serraLeftDopo.primoCoeffTrasmSolare.indexTipoVetro
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.Singolo
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                             vetroprima = "Singolo"
                         Case Archivi.Elementi.Finestra.E_TIPO_VETRO.Doppio
                             vetroprima = "Doppio"
@@ -658,7 +658,7 @@ Partial Public Class clStampaAsseverazione
                     End Select
 
                     Select Case serraLeftPrima.primoCoeffTrasmSolare.indexTipoVetro
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.Singolo
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                             vetropost = "Singolo"
                         Case Archivi.Elementi.Finestra.E_TIPO_VETRO.Doppio
                             vetropost = "Doppio"
@@ -782,7 +782,7 @@ Partial Public Class clStampaAsseverazione
                 ' listaidDOPO, so the second pass below won't print the same window again.
                 If schmchius = True Then
                     For i As Integer = 0 To listaSerramenti_TRAIANTE_PresenteInScenario.Count - 1
-                        If listaSerramenti_TRAIANTE_PresenteInScenario(i).TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.finestra Then Continue For
+                        If listaSerramenti_TRAIANTE_PresenteInScenario(i).TipoStruttura <> Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then Continue For
                         listaidDOPO.Add(listaSerramenti_TRAIANTE_PresenteInScenario(i).IdPrima)
                         listaidDOPO.Add(listaSerramenti_TRAIANTE_PresenteInScenario(i).IdDopo)
 
@@ -1162,15 +1162,15 @@ Partial Public Class clStampaAsseverazione
                                 End If
 
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                 bool_pdc_ris = True
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TLR
                                 bool_tele = True
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaiaBiomassaQ
                                 bool_bio_ris = True
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.cogeneratore
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Boiler
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
 
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SolareTermico
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SolareFV
@@ -1272,7 +1272,7 @@ Partial Public Class clStampaAsseverazione
 
                                 Select Case gen.categoria
 
-                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Boiler
+                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                         Dim boil As Archivi.clGeneratore_EnergiaElettrica = gen
                                         If boil.cmbTipoGeneratore = 1 Then
 
@@ -1322,7 +1322,7 @@ Partial Public Class clStampaAsseverazione
 
                                 Select Case gen.categoria
 
-                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
+                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                         Dim genpdc As Archivi.clPompaDiCalore = gen
                                         Dim sssss As Single
                                         tempSTstruct.pnPDC = genpdc.Pn(False, False)
@@ -1392,7 +1392,7 @@ Partial Public Class clStampaAsseverazione
 
                         End If
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.PDC_gas
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
 
                         Dim geopdc As Archivi.clPompaDiCalore = gen
 
@@ -1415,7 +1415,7 @@ Partial Public Class clStampaAsseverazione
 
                         listabiomasstrainate.Add(boil)
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.cogeneratore
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
 
                         Dim boil As Archivi.clCogeneratori = gen
 

@@ -203,7 +203,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
                             Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.StrutturaSostituita_0
                                 ' Every structure that is not Trasparente counts as opaque.
-                                If sost.TipoStruttura = Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.Trasparente Then
+                                If sost.TipoStruttura = Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                                     interventoSu_EnvelopeTrasp = True
                                 Else
                                     interventoSu_EnvelopeOpaco = True

@@ -250,13 +250,13 @@ Public Class ctrMotoreOrario_Sonda
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePAVIMENTO)  'nodo generico pavimento
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.copertura
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCOPERTURA)  'nodo generico copertura
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.porta_finestra
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PORTE
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePORTA)  'nodo generico porta
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.cassonetto
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCASSONETTO)
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.calda
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveSOFFITTO)
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.vetro
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveVETRO)
                 End Select
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
@@ -267,7 +267,7 @@ Public Class ctrMotoreOrario_Sonda
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePAVIMENTO)  'nodo generico pavimento
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.copertura
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCOPERTURA)  'nodo generico copertura
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.finestra
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePORTA)  'nodo generico porta
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.cassonetto
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCASSONETTO)

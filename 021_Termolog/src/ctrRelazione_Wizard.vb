@@ -644,7 +644,7 @@ Public Class ctrRelazione_Wizard
                             apporto.AggettoOrizzontale_b = agg.AggettoOrizzontale_b '   "
                             apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
-                            apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                            apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                             apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                             apporto.writeOnDB(conn, File_DB)
@@ -673,7 +673,7 @@ Public Class ctrRelazione_Wizard
                             apporto.OstruzioneEsterna_d = 0 '20132002
                             apporto.OstruzioneEsterna_h = 0 '20132002
 
-                            apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
+                            apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                             apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                             apporto.writeOnDB(conn, File_DB)
@@ -787,7 +787,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.AggettoOrizzontale_b = agg.AggettoOrizzontale_b '   "
                                 apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
-                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                 apporto.writeOnDB(conn, File_DB)
                             End If
@@ -812,7 +812,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.OstruzioneEsterna_d = 0 '20132002
                                 apporto.OstruzioneEsterna_h = 0 '20132002
 
-                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
+                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                 apporto.writeOnDB(conn, File_DB)
                             End If
@@ -934,7 +934,7 @@ Public Class ctrRelazione_Wizard
                                                 apporto.AggettoOrizzontale_b = agg.AggettoOrizzontale_b '   "
                                                 apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
-                                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                                                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                                 apporto.writeOnDB(conn, File_DB)
                                             End If
@@ -956,7 +956,7 @@ Public Class ctrRelazione_Wizard
                                                 apporto.OstruzioneEsterna_Angolo = agg.OstruzioneEsterna_Angolo ' 20132002
                                                 apporto.OstruzioneEsterna_d = 0 '20132002
                                                 apporto.OstruzioneEsterna_h = 0 '20132002
-                                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
+                                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                                                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                                                 apporto.writeOnDB(conn, File_DB)
                                             End If
@@ -1156,7 +1156,7 @@ Public Class ctrRelazione_Wizard
                 apporto.AggettoOrizzontale_b = agg.AggettoOrizzontale_b '   "
                 apporto.AggettoOrizzontale_H = agg.AggettoOrizzontale_H '   "
 
-                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AggettoOrizzontale
+                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 apporto.writeOnDB(conn, File_DB)
                 jp.GUIDApporti = apporto.GUIDApporti
@@ -1175,7 +1175,7 @@ Public Class ctrRelazione_Wizard
                 apporto.OstruzioneEsterna_Angolo = agg.OstruzioneEsterna_Angolo ' 20132002
                 apporto.OstruzioneEsterna_d = 0 '20132002
                 apporto.OstruzioneEsterna_h = 0 '20132002
-                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.ostruzioneEsterna
+                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.OSTRUZIONE_ESTERNA
                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 apporto.writeOnDB(conn, File_DB)
             End If
@@ -1762,7 +1762,7 @@ Public Class ctrRelazione_Wizard
     Private Sub CreaAggetto(ByVal profondità As Double, ByVal distanzadalsuolo As Double, ByVal altezza As Double, ByVal direzione As String, ByVal testo As String, ByVal collAgg As Termolog.Archivi.Edificio.clCollezioneAggetti_11300)
         'Crea aggetto orizzontale 
         Dim ao As New Archivi.Edificio.clAggetto
-        ao.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AggettoOrizzontale
+        ao.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE
         ao.bool_AggettiSuParete_OstruzioneDatiGeo = False
         ao.AggettoOrizzontale_b = profondità * 100
         ao.AggettoOrizzontale_a = distanzadalsuolo * 100

@@ -16,7 +16,7 @@ Partial Public Class Attestato
         Try
             Select Case genTabella.categoria
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_CALORE
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_Gas_CombustibileFossile
                     generatore = New Archivi.clGeneratore_Gas_CombustibileFossile(Archivi.ClGlobal.folderTemp,
                                          genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H, 2000)
@@ -77,7 +77,7 @@ Partial Public Class Attestato
                     End If
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_COGENERAZIONE
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                     Dim generatore As TERMOLOG.Archivi.clCogeneratori
                     generatore = New Archivi.clCogeneratori(Archivi.ClGlobal.folderTemp,
                                          genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
@@ -109,7 +109,7 @@ Partial Public Class Attestato
                     End If
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_CORRENTE_ELETTRICA
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                     Dim generatore As TERMOLOG.Archivi.clGeneratore_EnergiaElettrica
                     generatore = New Archivi.clGeneratore_EnergiaElettrica(Archivi.ClGlobal.folderTemp,
                                         genTabella.GUID_CEN, Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
@@ -126,7 +126,7 @@ Partial Public Class Attestato
                     generatore.boolUtilizzaPerAPE = genTabella.checked
                     generatore.SalvaXML(genTabella.GUID_GEN)
 
-                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GEN_MINI_EOLICO
+                Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.MINIEOLICO
                     ' mini-wind units are kept in Edificio.MiniEolici (cl_MiniEolico): no central, no register code
                     Dim generatore As Archivi.cl_MiniEolico = Archivi.ClGlobal.edificio.MiniEolici.Find(genTabella.GUID_GEN)
                     If Not IsNothing(generatore) AndAlso genTabella.annoInstallazione.Trim <> "" Then

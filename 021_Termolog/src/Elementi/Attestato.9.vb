@@ -232,11 +232,11 @@ Partial Public Class Attestato
     Private Function ConvertiCategoria(tipo As clGeneratoreBase_XML) As Integer
         On Error Resume Next
         Select Case tipo.categoria
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleriscaldamentoOTeleraffrescamento
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                 ConvertiCategoria = 18
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                 ConvertiCategoria = 2
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaAcondensazione
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 ConvertiCategoria = 3
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.altro_Gas_Gasolio_Elettrico
                 ConvertiCategoria = 0
@@ -292,7 +292,7 @@ Partial Public Class Attestato
                 End If
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompaDiCaloreAriaAcqua
                 Return 8
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CogenerazioneOTrigenerazione
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 ConvertiCategoria = 19
         End Select
     End Function
@@ -324,7 +324,7 @@ Partial Public Class Attestato
                             TipoXMLAPE = 1
                         End If
                 End Select
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CaldaiaAcondensazione
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                 ' IIf evaluates both branches and returns an Object, which is converted to Integer
                 ' on assignment. The result is 36 for the CHP/TLR service and 3 otherwise.
                 TipoXMLAPE = IIf(gen.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.CHP_o_TLR, 36, 3)
@@ -407,9 +407,9 @@ Partial Public Class Attestato
                             End Select
                     End Select
                 End If
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TeleriscaldamentoOTeleraffrescamento
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                 TipoXMLAPE = 18
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CogenerazioneOTrigenerazione
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 TipoXMLAPE = 19
         End Select
     End Function

@@ -54,14 +54,14 @@ Partial Public Class Relazione
         ' such as transport (Img), always goes through the per-unit branch.
         Dim ce As Boolean = False
         Select Case singoloServizio
-            Case E_SINGOLO_SERVIZIO.Risc : ce = Edificio.CENTRALIZZATO_Riscaldamento
-            Case E_SINGOLO_SERVIZIO.ACS : ce = Edificio.CENTRALIZZATO_ACS
+            Case E_SINGOLO_SERVIZIO.H : ce = Edificio.CENTRALIZZATO_Riscaldamento
+            Case E_SINGOLO_SERVIZIO.W : ce = Edificio.CENTRALIZZATO_ACS
             Case E_SINGOLO_SERVIZIO.Cond : ce = Edificio.CENTRALIZZATO_Raffrescamento
             ' Lighting takes the heating centralization flag, since no separate flag is read for
             ' it here. Changing the heating setting also moves lighting between the two branches.
-            Case E_SINGOLO_SERVIZIO.Illum : ce = Edificio.CENTRALIZZATO_Riscaldamento
+            Case E_SINGOLO_SERVIZIO.L : ce = Edificio.CENTRALIZZATO_Riscaldamento
             ' Ventilation also follows the heating flag, not a flag of its own.
-            Case E_SINGOLO_SERVIZIO.Vent : ce = Edificio.CENTRALIZZATO_Riscaldamento
+            Case E_SINGOLO_SERVIZIO.V : ce = Edificio.CENTRALIZZATO_Riscaldamento
         End Select
 
         ' Central plant branch. Apart from grid electricity, each month is assigned with = from
@@ -84,11 +84,11 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 ' Each monthly value is divided by 3.6 before it is added. A unit
                                 ' value of 36 in a month adds 10 to that month.
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
                             End Select
                         Next
                     Next
@@ -99,11 +99,11 @@ Partial Public Class Relazione
                 Case TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Delivered_Nearby_GAS_NATURALE
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                         End Select
                     Next
 
@@ -111,11 +111,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                         End Select
                     Next
 
@@ -123,11 +123,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
                         End Select
                     Next
 
@@ -136,11 +136,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                         End Select
                     Next
 
@@ -149,11 +149,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                         End Select
                     Next
 
@@ -161,11 +161,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                         End Select
                     Next
 
@@ -174,11 +174,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
                         End Select
                     Next
 
@@ -186,11 +186,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                         End Select
                     Next
 
@@ -199,11 +199,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                         End Select
                     Next
 
@@ -212,11 +212,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                         End Select
                     Next
 
@@ -225,11 +225,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
                         End Select
                     Next
 
@@ -240,11 +240,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
                         End Select
                     Next
 
@@ -255,11 +255,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
                         End Select
                     Next
 
@@ -267,11 +267,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
                         End Select
                     Next
 
@@ -281,11 +281,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
                         End Select
                     Next
 
@@ -295,11 +295,11 @@ Partial Public Class Relazione
 
                     For i As Integer = 0 To 11
                         Select Case singoloServizio
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
                         End Select
                     Next
 
@@ -317,11 +317,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 ' Transport is handled only in this branch, because the flag
                                 ' selection above never marks it as centralized.
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.outPhv_T_2013.Qel_ScopertoDaPhv(i) / 3.6
@@ -338,11 +338,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GAS_NATURALE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GAS_NATURALE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GAS_NATURALE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GAS_NATURALE(i)
                             End Select
                         Next
@@ -355,11 +355,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GASOLIO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GASOLIO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GASOLIO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GASOLIO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GASOLIO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GASOLIO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GASOLIO(i)
                             End Select
                         Next
@@ -371,11 +371,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GPL(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GPL(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GPL(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GPL(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GPL(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GPL(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GPL(i)
                             End Select
                         Next
@@ -389,11 +389,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                             End Select
                         Next
@@ -406,11 +406,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_SOLIDA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_SOLIDA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                             End Select
                         Next
@@ -421,11 +421,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_TELERISCALDAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_TELERISCALDAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_TELERISCALDAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_TELERISCALDAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_TELERISCALDAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_TELERISCALDAMENTO(i)
                             End Select
                         Next
@@ -437,11 +437,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_CARBONE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_CARBONE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_CARBONE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_CARBONE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_CARBONE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_CARBONE(i)
                             End Select
                         Next
@@ -451,11 +451,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             End Select
                         Next
@@ -467,11 +467,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             End Select
                         Next
@@ -483,11 +483,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_TELERAFFRESCAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_TELERAFFRESCAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_TELERAFFRESCAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                             End Select
                         Next
@@ -500,11 +500,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qos_POMPE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qos_POMPE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qos_POMPE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qos_POMPE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qos_POMPE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qos_POMPE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qos_POMPE(i)
                             End Select
                         Next
@@ -518,11 +518,11 @@ Partial Public Class Relazione
                     For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Q_sol_out(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Q_sol_out(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Q_sol_out(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Q_sol_out(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Q_sol_out(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Q_sol_out(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Q_sol_out(i)
                             End Select
                         Next
@@ -536,11 +536,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qp_ren(i)
                             End Select
                         Next
@@ -553,11 +553,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.Qp_nren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qp_nren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qp_nren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.Qp_nren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qp_nren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qp_nren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qp_nren(i)
                             End Select
                         Next
@@ -569,11 +569,11 @@ Partial Public Class Relazione
 
                         For i As Integer = 0 To 11
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : res(i) += UI.out_UnitaCalcoloH_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : res(i) += UI.out_UnitaCalcoloW_2013.QpTot(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.QpTot(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.QpTot(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : res(i) += UI.out_UnitaCalcoloL_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : res(i) += UI.out_UnitaCalcoloV_2013.QpTot(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.QpTot(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.QpTot(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.QpTot(i)
                             End Select
                         Next
@@ -598,11 +598,11 @@ Partial Public Class Relazione
                         ' depends on that month's data alone.
                         For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Risultati_DettagliImpianto_2013.UnitàImmobiliari
                             Select Case singoloServizio
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Risc : fabbisogno(i) += UI.out_UnitaCalcoloH_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.ACS : fabbisogno(i) += UI.out_UnitaCalcoloW_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : fabbisogno(i) += UI.out_UnitaCalcoloH_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : fabbisogno(i) += UI.out_UnitaCalcoloW_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : fabbisogno(i) += UI.out_UnitaCalcoloC_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloC_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Illum : fabbisogno(i) += UI.out_UnitaCalcoloL_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloL_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Vent : fabbisogno(i) += UI.out_UnitaCalcoloV_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloV_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : fabbisogno(i) += UI.out_UnitaCalcoloL_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloL_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : fabbisogno(i) += UI.out_UnitaCalcoloV_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloV_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : fabbisogno(i) += UI.out_UnitaCalcoloT_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloT_2013.Qp_ren(i)
                             End Select
                         Next

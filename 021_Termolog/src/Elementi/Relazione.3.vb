@@ -51,7 +51,7 @@ Partial Public Class Relazione
             Case E_QUALI_TUBAZIONI.DISTRIBUZIONE_IDRONICA_H
                 ' The whole case is skipped when the results report no analytic hydronic heating
                 ' system. The return value then stays False.
-                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Riscaldamento_Idronico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_H) Then
+                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H) Then
                     'CREO IL QUADRO SINOTTICO DEI GLOBALI
                     For Each SI As TERMOLOG.Archivi.cl_SistemaImpiantistico_H In Risultati_DettagliImpianto_2013.SistemiImpiantistici_H
                         ' The system is taken from the saved results, but the analytic flag is
@@ -81,7 +81,7 @@ Partial Public Class Relazione
                                     ' work grows as systems × zones × branches.
                                     If Ramificazione.GUID_SI = SI.GUID Then
                                         'SERVIZIO IDRICO - UTENZA
-                                        Dim Collezione_ACQUA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H, ZR.Id, Ramificazione.GUID)
+                                        Dim Collezione_ACQUA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, ZR.Id, Ramificazione.GUID)
                                         ' An empty collection means the branch has no user-side
                                         ' pipes. In that case no section is written for it, and
                                         ' the result flag is left unchanged.
@@ -119,7 +119,7 @@ Partial Public Class Relazione
 
 
                                         'SERVIZIO IDRICO - TERZIARIO
-                                        Dim Collezione_ACQUA_Terziario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H, ZR.Id, Ramificazione.GUID)
+                                        Dim Collezione_ACQUA_Terziario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, ZR.Id, Ramificazione.GUID)
                                         ' The tertiary pipes are looked up separately from the
                                         ' user pipes. A branch can produce a user section, a
                                         ' tertiary section, both, or neither.
@@ -159,7 +159,7 @@ Partial Public Class Relazione
             Case E_QUALI_TUBAZIONI.DISTRIBUZIONE_AERAULICA_H
                 'In reatà nulla cambia rispetto al distribuzione idronica precedente (inizio), idrico e terziaroi al posto della cucina
 
-                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RAFFRESCAMENTO_AERAULICO, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_H) Then
+                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H) Then
 
                     'CREO IL QUADRO SINOTTICO DEI GLOBALI
                     For Each SI As TERMOLOG.Archivi.cl_SistemaImpiantistico_H In Risultati_DettagliImpianto_2013.SistemiImpiantistici_H
@@ -186,7 +186,7 @@ Partial Public Class Relazione
                                 For Each Ramificazione As TERMOLOG.Archivi.cl_Ramificazione_H In ZR.Ramificazioni_H
                                     If Ramificazione.GUID_SI = SI.GUID Then
                                         'SERVIZIO ARIA - UTENZA
-                                        Dim Collezione_ARIA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni_Aria = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_H, ZR.Id, Ramificazione.GUID, False)
+                                        Dim Collezione_ARIA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni_Aria = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.H, ZR.Id, Ramificazione.GUID, False)
                                         If Collezione_ARIA_Secondario.Count > 0 Then
                                             'RIEMPIO LA COLLEZIONE TUBAZIONI 1
                                             Dim Collezione_ARIA_Secondario_Final As New TERMOLOG.Archivi.clCollezioneTubazioni_Aria
@@ -220,7 +220,7 @@ Partial Public Class Relazione
             Case E_QUALI_TUBAZIONI.DISTRIBUZIONE_IDRONICA_W
                 ' Hot-water systems are checked against the hydronic typology under the hot-water
                 ' service.
-                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Riscaldamento_Idronico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_W) Then
+                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W) Then
                     'CREO IL QUADRO SINOTTICO DEI GLOBALI
                     For Each SI As TERMOLOG.Archivi.cl_SistemaImpiantistico_W In Risultati_DettagliImpianto_2013.SistemiImpiantistici_W
                         ' Unlike heating and cooling, no hydronic or aeraulic filter is applied.
@@ -246,7 +246,7 @@ Partial Public Class Relazione
                                 For Each Ramificazione As TERMOLOG.Archivi.cl_Ramificazione_W In ZR.Ramificazioni_W
                                     If Ramificazione.GUID_SI = SI.GUID Then
                                         'SERVIZIO IDRICO - UTENZA
-                                        Dim Collezione_ACQUA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_W, ZR.Id, Ramificazione.GUID)
+                                        Dim Collezione_ACQUA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.W, ZR.Id, Ramificazione.GUID)
                                         If Collezione_ACQUA_Secondario.Count > 0 Then
                                             'RIEMPIO LA COLLEZIONE TUBAZIONI 1
                                             Dim Collezione_ACQUA_Secondario_Final As New TERMOLOG.Archivi.clCollezioneTubazioni
@@ -280,7 +280,7 @@ Partial Public Class Relazione
             Case E_QUALI_TUBAZIONI.DISTRIBUZIONE_IDRONICA_C
                 ' Cooling reuses the hydronic typology, with the cooling service selecting which
                 ' systems count.
-                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Riscaldamento_Idronico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_C) Then
+                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C) Then
                     'CREO IL QUADRO SINOTTICO DEI GLOBALI
                     For Each SI As TERMOLOG.Archivi.cl_SistemaImpiantistico_C In Risultati_DettagliImpianto_2013.SistemiImpiantistici_C
                         ' Only hydronic cooling systems are handled here. Aeraulic cooling is
@@ -304,7 +304,7 @@ Partial Public Class Relazione
                                 For Each Ramificazione As TERMOLOG.Archivi.cl_Ramificazione_C In ZR.Ramificazioni_C
                                     If Ramificazione.GUID_SI = SI.GUID Then
                                         'SERVIZIO IDRICO - UTENZA
-                                        Dim Collezione_ACQUA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C, ZR.Id, Ramificazione.GUID)
+                                        Dim Collezione_ACQUA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ramificazione.GUID)
                                         If Collezione_ACQUA_Secondario.Count > 0 Then
                                             'RIEMPIO LA COLLEZIONE TUBAZIONI 1
                                             Dim Collezione_ACQUA_Secondario_Final As New TERMOLOG.Archivi.clCollezioneTubazioni
@@ -326,7 +326,7 @@ Partial Public Class Relazione
                                         End If
 
                                         'SERVIZIO IDRICO - TERZIARIO
-                                        Dim Collezione_ACQUA_Terziario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C, ZR.Id, Ramificazione.GUID)
+                                        Dim Collezione_ACQUA_Terziario As TERMOLOG.Archivi.clCollezioneTubazioni = Edificio.Get_Tubazioni_ACQUA_Terziario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ramificazione.GUID)
                                         ' As for heating, cooling branches can also have tertiary
                                         ' water pipes, and these are reported in their own
                                         ' section.
@@ -360,7 +360,7 @@ Partial Public Class Relazione
             Case E_QUALI_TUBAZIONI.DISTRIBUZIONE_AERAULICA_C
                 ' The case is skipped entirely unless the results report an analytic aeraulic
                 ' system for the cooling service.
-                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.RAFFRESCAMENTO_AERAULICO, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.SERVIZIO_C) Then
+                If Risultati_DettagliImpianto_2013.PresentiSI_Analitici_perServizio(TERMOLOG.Archivi.cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico, TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C) Then
                     'CREO IL QUADRO SINOTTICO DEI GLOBALI
                     For Each SI As TERMOLOG.Archivi.cl_SistemaImpiantistico_C In Risultati_DettagliImpianto_2013.SistemiImpiantistici_C
                         ' Only aeraulic cooling systems whose building counterpart has analytic
@@ -390,7 +390,7 @@ Partial Public Class Relazione
                                     ' its own system comes up in the outer loop.
                                     If Ramificazione.GUID_SI = SI.GUID Then
                                         'SERVIZIO ARIA - UTENZA
-                                        Dim CollezioneARIA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni_Aria = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.SERVIZIO_C, ZR.Id, Ramificazione.GUID, False)
+                                        Dim CollezioneARIA_Secondario As TERMOLOG.Archivi.clCollezioneTubazioni_Aria = Edificio.Get_Tubazioni_ARIA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ramificazione.GUID, False)
                                         If CollezioneARIA_Secondario.Count > 0 Then
                                             'RIEMPIO LA COLLEZIONE TUBAZIONI 1
                                             Dim Collezione_ARIA_Secondario_Final As New TERMOLOG.Archivi.clCollezioneTubazioni_Aria
