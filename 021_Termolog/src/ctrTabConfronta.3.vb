@@ -65,8 +65,8 @@ Partial Public Class ctrTabConfronta
     Dim pGUID As String = "" '---> usiamolo per individuare la sessione di certificazione
 
     Dim pGUID_SCENARIO_2013 As String = ""
-    Dim Diagnosi As Boolean = False
-    Dim SpesaBollette As Double = 0
+    Public Diagnosi As Boolean = False
+    Public SpesaBollette As Double = 0
 
     Public pMostraComputo As Boolean = False
 #End Region

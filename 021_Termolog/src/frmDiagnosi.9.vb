@@ -523,8 +523,8 @@ Partial Public Class frmDiagnosi
             Case ctrHOME_Stampa.E_STAMPE.PONTI_FEM
                 Dim selezione As New frmStampa_SelezioneStrutture(True)
                 If selezione.ShowDialog = DialogResult.OK Then
-                    If selezione.StrutturaDaStampare.ContainsKey(TERMOLOG.Archivi.E_STRUTTURA.PONTE_TERMICO) Then
-                        If selezione.StrutturaDaStampare(TERMOLOG.Archivi.E_STRUTTURA.PONTE_TERMICO).Count > 0 Then
+                    If selezione.StrutturaDaStampare.ContainsKey(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE) Then
+                        If selezione.StrutturaDaStampare(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE).Count > 0 Then
                             Dim status As New frmStatus
                             status.AnnullaAbilitato = False
                             ' The previous output is deleted first. Otherwise a stale report could
@@ -536,7 +536,7 @@ Partial Public Class frmDiagnosi
 
                             Dim PT As New Archivi.Elementi.clCollezionePontiTermici
                             PT.RetrieveFromDB(clGlobal.File_DB, clCollezionePontiTermici.E_ORDINA_PONTI.id_asc, "", False, False, False)
-                            TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(fileDaAprire, False, selezione.StrutturaDaStampare(TERMOLOG.Archivi.E_STRUTTURA.PONTE_TERMICO), status, PT)
+                            TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa.StampaComplessiva(fileDaAprire, False, selezione.StrutturaDaStampare(TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE), status, PT)
                             status.Dispose()
                         End If
                     End If
