@@ -108,7 +108,7 @@ Partial Public Class EstesoV5
                 prec.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura)
 
                 Select Case prec.Tipo
-                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Balcone, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Esterna
+                    Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Balcone, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 0
                     Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Interna
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 1

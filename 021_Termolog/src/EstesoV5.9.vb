@@ -104,13 +104,13 @@ Partial Public Class EstesoV5
                     opaca.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(Me.foldertemp), disp.IDStruttura, False, Nothing)
                     ' Opaque types not listed here leave tipo at its default value.
                     Select Case opaca.TipoOpaca
-                        Case Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO, Archivi.Elementi.Opaca.E_TIPO.PARETE_NON_ORIZZONTALE
+                        Case Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO, Archivi.Elementi.Opaca.E_TIPO.PARETE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
-                        Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_INTERNE
+                        Case Archivi.Elementi.Opaca.E_TIPO.Muro_interno
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
                         Case Archivi.Elementi.Opaca.E_TIPO.C_PARETI_CON_INTERCAPEDINE, Archivi.Elementi.Opaca.E_TIPO.SOFFITTO
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2
-                        Case Archivi.Elementi.Opaca.E_TIPO.C_VETRATE
+                        Case Archivi.Elementi.Opaca.E_TIPO.VETRO
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 3
                     End Select
                     confineAmbienteNonClimatizzato.superficieOpaca(iopaca).descrizione = opaca.Nome
@@ -155,7 +155,7 @@ Partial Public Class EstesoV5
                     Select Case pre.Tipo
                         Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Generica, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Terreno
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 0
-                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Divisorio_verticale
+                        Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 1
                         Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Divisorio_orizzontale, Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.Copertura
                             confineAmbienteNonClimatizzato.superficieOpaca(iopaca).tipo = 2

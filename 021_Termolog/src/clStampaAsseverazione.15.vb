@@ -579,7 +579,7 @@ Partial Public Class clStampaAsseverazione
                                 telaioprima = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaioprima = "PVC"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno_alluminio, Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_LEGNO, Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
                                 telaioprima = "Legno"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.altre
                                 Select Case serraLeftDopo.primoTelaio.indexTipo
@@ -595,7 +595,7 @@ Partial Public Class clStampaAsseverazione
                                 telaioprima = "PVC"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaioprima = "PVC"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno_alluminio
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_LEGNO
                                 telaioprima = "Legno"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
                                 Select Case serraLeftDopo.primoTelaio.indexTipo
@@ -612,7 +612,7 @@ Partial Public Class clStampaAsseverazione
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaiopost = "PVC"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno_alluminio, Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_LEGNO, Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
                                 telaiopost = "Legno"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.altre
                                 Select Case serraLeftPrima.primoTelaio.indexTipo
@@ -627,7 +627,7 @@ Partial Public Class clStampaAsseverazione
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.PVC_PROFILO_VUOTO
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.pvc_rinf_acciaio
                                 telaiopost = "PVC"
-                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno_alluminio
+                            Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.METALLO_LEGNO
                                 telaiopost = "Legno"
                             Case Archivi.Elementi.Finestra.E_TIPO_MATERIALE_TELAIO.legno
                                 Select Case serraLeftPrima.primoTelaio.indexTipo
@@ -645,11 +645,11 @@ Partial Public Class clStampaAsseverazione
                     Select Case serraLeftDopo.primoCoeffTrasmSolare.indexTipoVetro
                         Case Archivi.Elementi.Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                             vetroprima = "Singolo"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.Doppio
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
                             vetroprima = "Doppio"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.bassoemissivo_argon
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_CON_RIVESTIMENTO_BASSO_EMISSIVO
                             vetroprima = "A bassa emissione"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                             vetroprima = "Triplo"
                         Case Archivi.Elementi.Finestra.E_TIPO_VETRO.vuoto_bassoemissivo
                             vetroprima = "A bassa emissione"
@@ -660,11 +660,11 @@ Partial Public Class clStampaAsseverazione
                     Select Case serraLeftPrima.primoCoeffTrasmSolare.indexTipoVetro
                         Case Archivi.Elementi.Finestra.E_TIPO_VETRO.VETRO_SINGOLO
                             vetropost = "Singolo"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.Doppio
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_NORMALE
                             vetropost = "Doppio"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.bassoemissivo_argon
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.DOPPIO_VETRO_CON_RIVESTIMENTO_BASSO_EMISSIVO
                             vetropost = "A bassa emissione"
-                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO
+                        Case Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_NORMALE
                             vetropost = "Triplo"
                         Case Archivi.Elementi.Finestra.E_TIPO_VETRO.vuoto_bassoemissivo
                             vetropost = "A bassa emissione"
@@ -1111,7 +1111,7 @@ Partial Public Class clStampaAsseverazione
                         sommatotPn += gen.Pn(False, False)
 
                         Select Case gen.categoria
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CondensingBoiler
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
 
                                 Dim generatorecnd As Archivi.clGeneratore_Gas_CombustibileFossile = gen
 
@@ -1164,15 +1164,15 @@ Partial Public Class clStampaAsseverazione
 
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO
                                 bool_pdc_ris = True
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TLR
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
                                 bool_tele = True
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaiaBiomassaQ
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
                                 bool_bio_ris = True
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
 
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
 
-                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SolareTermico
+                            Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SOLARE_TERMICO
                             Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.SolareFV
                         End Select
 
@@ -1281,7 +1281,7 @@ Partial Public Class clStampaAsseverazione
                                             tempSTstruct.pnSost = boil.Pn(False, False)
                                         End If
 
-                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CondensingBoiler
+                                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                                         Dim boil As Archivi.clGeneratore_Gas_CombustibileFossile = gen
 
                                         ' A gas boiler counts only when the plant has bool31
@@ -1364,7 +1364,7 @@ Partial Public Class clStampaAsseverazione
 
                 Select Case gen.categoria
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.CondensingBoiler
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE
                         Dim boil As Archivi.clGeneratore_Gas_CombustibileFossile = gen
 
                         If boil.EunGeneratoreACondensazione Then
@@ -1403,13 +1403,13 @@ Partial Public Class clStampaAsseverazione
 
                         End If
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TLR
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.TELERISCALDAMENTO
 
                         Dim boil As Archivi.clTeleriscaldamento = gen
 
                         listateleriscalditrainati.Add(boil)
 
-                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.caldaiaBiomassaQ
+                    Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
 
                         Dim boil As Archivi.clGeneratore_Biomassa = gen
 
@@ -2338,7 +2338,7 @@ Partial Public Class clStampaAsseverazione
         If valoredelMassimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine) Then
 
             For Each sost As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VECC_colonnine Then
+                If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA Then
                     Dim cveicolare As Single = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Colonnine).CostoComplessivo
                     ds.Tables("CancellaColonnine").Rows.Add({cveicolare.ToString("N2")})
                     Exit For
@@ -2359,7 +2359,7 @@ Partial Public Class clStampaAsseverazione
         If valoredelMassimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BARRIERE_INVISIBILI) Then
 
             For Each sost As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
-                If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BARRIERE_INVISIBILI Then
+                If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE Then
                     Dim barriereinvis As Single = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BARRIERE_INVISIBILI).CostoComplessivo
                     ds.Tables("CancellaBarriere").Rows.Add({barriereinvis.ToString("N2")})
                     Exit For

@@ -125,11 +125,11 @@ Partial Public Class clStampaInterventoSuperbonus
                 Case Archivi.Certificazione.Scenario.E_TIPO_REN.involucroTrasparente_2
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.StrutturaSostituita_0
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                                 interventoSu_EnvelopeTrasp = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SchermatureSolari_10
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                                 interventoSu_SchermatureEst = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicole_9
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                                 interventoSu_Pellicole = True
                         End Select
                     Next
@@ -137,15 +137,15 @@ Partial Public Class clStampaInterventoSuperbonus
                 Case Archivi.Certificazione.Scenario.E_TIPO_REN.impiantoRiscaldamento_3
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_1
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                                 interventoSu_GeneratoreRISC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ValvoleRegolazione_3
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                                 interventoSu_ValvoleRegolazione = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pompe_8
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                                 interventoSu_PompeRISC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA_12
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                                 interventoSu_UTARISC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Contabilizzazione_11
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                                 interventoSu_Contabilizzazione = True
                         End Select
                     Next
@@ -153,11 +153,11 @@ Partial Public Class clStampaInterventoSuperbonus
                 Case Archivi.Certificazione.Scenario.E_TIPO_REN.impiantoRaffrescamento_4
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_1
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                                 interventoSu_GeneratoreRAFF = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pompe_8
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                                 interventoSu_PompeRAFF = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA_12
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                                 interventoSu_UTARAFF = True
                         End Select
                     Next
@@ -165,22 +165,22 @@ Partial Public Class clStampaInterventoSuperbonus
                 Case Archivi.Certificazione.Scenario.E_TIPO_REN.altriInterventi_5
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VMC_4
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                                 interventoSu_VMC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Relamping_6
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                                 interventoSu_Relamping = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS_14
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                                 interventoSu_BACS = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonnineRicarica_15
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                                 interventoSu_ColonninaRicarica = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BarriereAntisismiche_17
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                                 interventoSu_BarriereAntisismiche = True
                         End Select
                     Next
 
                 Case Archivi.Certificazione.Scenario.E_TIPO_REN.solare_6
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
-                        If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_2 Then
+                        If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                             If sost.GUIDSolareTermico <> "" AndAlso sost.isSolareTermico Then
                                 esisteSolareTermico = True
                             End If
@@ -201,41 +201,41 @@ Partial Public Class clStampaInterventoSuperbonus
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
 
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.StrutturaSostituita_0
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
                                 ' Every structure that is not Trasparente counts as opaque.
                                 If sost.TipoStruttura = Termolog.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA Then
                                     interventoSu_EnvelopeTrasp = True
                                 Else
                                     interventoSu_EnvelopeOpaco = True
                                 End If
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.SchermatureSolari_10
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SCHERMATURE
                                 interventoSu_SchermatureEst = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pellicole_9
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_PELLICOLE
                                 interventoSu_Pellicole = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Generatore_1
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
                                 interventoSu_GeneratoreRISC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ValvoleRegolazione_3
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE
                                 interventoSu_ValvoleRegolazione = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Pompe_8
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                                 interventoSu_PompeRISC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.UTA_12
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_UTA
                                 interventoSu_UTARISC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Contabilizzazione_11
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_CONTABILIZZAZIONE
                                 interventoSu_Contabilizzazione = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.VMC_4
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
                                 interventoSu_VMC = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Relamping_6
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.RELAMPING
                                 interventoSu_Relamping = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BACS_14
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS
                                 interventoSu_BACS = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.ColonnineRicarica_15
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_COLONNINA
                                 interventoSu_ColonninaRicarica = True
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.BarriereAntisismiche_17
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE
                                 interventoSu_BarriereAntisismiche = True
 
                             ' Unlike the solare_6 case, only a non-empty GUID is checked here,
                             ' without isSolareTermico or isSolareFotovoltaico.
-                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_2
+                            Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
                                 If sost.GUIDSolareTermico <> "" Then
                                     esisteSolareTermico = True
                                     interventoSu_Solare = True
@@ -424,7 +424,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
             'trova i guid di solare
             For Each sost As Termolog.Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
-                If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.Solare_2 Then
+                If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                     GUIDTermico = sost.GUIDSolareTermico
                     GUIDFoto = sost.GUIDSolareFoto
                 End If

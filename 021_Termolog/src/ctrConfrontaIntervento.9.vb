@@ -249,9 +249,9 @@ Partial Public Class ctrConfrontaIntervento
                     Case E_CMBTIPO.Copertura
                         oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                     Case E_CMBTIPO.Porta
-                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Porte
+                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PORTA
                     Case E_CMBTIPO.Pavimento
-                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Inferiore
+                        oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
                     Case E_CMBTIPO.Cassonetto
                         oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
                     Case E_CMBTIPO.Soffitto
@@ -305,22 +305,22 @@ Partial Public Class ctrConfrontaIntervento
         Select Case Strutture_SimulaCmbTipo()
             Case E_CMBTIPO.Parete
                 oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
-                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structParete
+                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Opaca_verticale
             Case E_CMBTIPO.Copertura
                 oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
-                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structCopertura
+                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Copertura
             Case E_CMBTIPO.Porta
-                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Porte
-                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structPorta
+                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PORTA
+                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Porta
             Case E_CMBTIPO.Pavimento
-                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Inferiore
-                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structPavimento
+                oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
+                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
             Case E_CMBTIPO.Cassonetto
                 oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Cassonetto
-                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structCassonetto
+                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Cassonetto
             Case E_CMBTIPO.Soffitto
                 oppa.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.Soffitto
-                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structSoffitto
+                str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Soffitto
         End Select
         Dim D As Date = ClGlobal.prog.DataDIA
         ' Certification-only projects without SuperBonus take their limits as of 1 January 2021.
@@ -363,7 +363,7 @@ Partial Public Class ctrConfrontaIntervento
         ListaIdDopo2.Clear()
 
         Dim str As New TERMOLOG.Archivi.ULimiteStruttura(ClGlobal.folderTemp)
-        str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.structFinestre
+        str.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Finestra
         Dim D As Date = ClGlobal.prog.DataDIA
         If ClGlobal.prog.SoloCERTIFICAZIONE AndAlso Not ClGlobal.prog.SuperBonus Then D = New Date(2021, 1, 1)
         str.E_UnaStruttura_Relazione(ClGlobal.prog, D, "Detrazioni superbonus")
@@ -449,14 +449,14 @@ Partial Public Class ctrConfrontaIntervento
             End If
             fine.primoVetro.NomeOpaca_Vetro = nomevetro
             fine.primoVetro.indexProprieta = 1
-            fine.primoCoeffTrasmSolare.indexTipoVetro = Termolog.Archivi.Elementi.Finestra.E_TIPO_VETRO.TripliBE
+            fine.primoCoeffTrasmSolare.indexTipoVetro = Termolog.Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO
             fine.Calcola_Ug(True)
 
 
         Else
             fine.primoVetro.NomeOpaca_Vetro = nomevetro
             fine.primoVetro.indexProprieta = 1
-            fine.secondoCoeffTrasmSolare.indexTipoVetro = Termolog.Archivi.Elementi.Finestra.E_TIPO_VETRO.TripliBE
+            fine.secondoCoeffTrasmSolare.indexTipoVetro = Termolog.Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO
             fine.Calcola_Ug(False)
         End If
         fine.Calcola_Psi_g(primo)

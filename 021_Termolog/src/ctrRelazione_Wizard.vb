@@ -196,7 +196,7 @@ Public Class ctrRelazione_Wizard
             ' WizardPage6 and WizardPage12 are removed and added again to give the order ..., 9,
             ' 6, 12.
             Select Case clGlobal.prog.Classificazione
-                Case clProgetto.E_CLASSIFICAZIONE.toInfanzia, clProgetto.E_CLASSIFICAZIONE.toUfficio, clProgetto.E_CLASSIFICAZIONE.ElobSaV
+                Case clProgetto.E_CLASSIFICAZIONE.E_7, clProgetto.E_CLASSIFICAZIONE.E_2, clProgetto.E_CLASSIFICAZIONE.ElobSaV
                     If Wizard1.WizardPages.Contains(WizardPage9) = False Then
                         'lo aggiungo io aggiungendo tutte le pagine che lo seguono
                         Wizard1.WizardPages.Remove(WizardPage6)
@@ -460,9 +460,9 @@ Public Class ctrRelazione_Wizard
 
         ' Only these three classifications have the lighting page. For them the zone's lighting,
         ' ACS activity, temperatures and humidity are rewritten before the dispersions are built.
-        If clGlobal.prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.toInfanzia Or _
+        If clGlobal.prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_7 Or _
             clGlobal.prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.ElobSaV Or _
-            clGlobal.prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.toUfficio Then
+            clGlobal.prog.Classificazione = clProgetto.E_CLASSIFICAZIONE.E_2 Then
 
             zn = New Archivi.Edificio.clZonaRiscaldata_11300(prog, clGlobal.folderTemp)
             zn.readFromDB(Nothing, prog.Wizard.ID_Zona, True, False)
@@ -486,7 +486,7 @@ Public Class ctrRelazione_Wizard
                 Dim sup As Double = 0
 
                 Select Case clGlobal.prog.Classificazione
-                    Case clProgetto.E_CLASSIFICAZIONE.toInfanzia
+                    Case clProgetto.E_CLASSIFICAZIONE.E_7
                         tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.SCUOLA_GIARDINO_D) & ";"
                         sup = zn.SupUtile
                     Case clProgetto.E_CLASSIFICAZIONE.ElobSaV
@@ -496,7 +496,7 @@ Public Class ctrRelazione_Wizard
                         Else
                             tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.TEATRO_CINEMA_ASSEMBLEE_NO_ACS) & ";"
                         End If
-                    Case clProgetto.E_CLASSIFICAZIONE.toUfficio
+                    Case clProgetto.E_CLASSIFICAZIONE.E_2
                         tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.OSPEDALE_CASA_DI_CURA) & ";"
                         sup = zn.SupUtile
                 End Select

@@ -98,7 +98,7 @@ Public Class frmAPE2015_EsportaXML
                 Return False
             End If
 
-            If (ClGlobal.prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.Intero_edificio) Then
+            If (ClGlobal.prog.APE2015_OggettoAttestato = clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO) Then
                 MsgBox(My.Resources.Resources.Il_portale_Regione_Valle_d_Aos0, vbInformation, My.Resources.Resources.Attenzione)
                 cmbOggettoAttestato.Focus()
                 Return False
@@ -242,7 +242,7 @@ Public Class frmAPE2015_EsportaXML
         cmbOggettoAttestato.Items.Clear()
         cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.Unita_Immobiliare))
         cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.Unita_Immobiliare_in_collegamento_satellite))
-        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.Intero_edificio))
+        cmbOggettoAttestato.Items.Add(clProgetto.DaEnumAString_OGGETTO_ATTESTATO_APE2015(clProgetto.E_OGGETTO_ATTESTATO_APE2015.EDIFICIO_INTERO))
         ' These defaults apply until Mostra sets the saved values at Load.
         cmbOggettoAttestato.SelectedIndex = 1
         cmbOggettoAttestato.EndUpdate()

@@ -118,11 +118,11 @@ Friend Class ctrWizard_Generali
         'superficie disperdente
         Dim ui As Archivi.Edificio.UnitàImmobiliare = Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(0)
         txtS_Parete_Esterno.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ESTERNO)
-        txtS_Parete_ZNR.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ADIACENTE_ZNR)
-        txtS_Pavimento_Esterno.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_PARETE_ESTERNO)
-        txtS_Pavimento_ZNR.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_PARETE_ZNR)
-        txtS_Coperture_Esterno.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.SOFFITTO_PARETE_ESTERNO)
-        txtS_Coperture_ZNR.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.SOFFITTO_PARETE_ZNR)
+        txtS_Parete_ZNR.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Parete_ZNR)
+        txtS_Pavimento_Esterno.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_Esterno)
+        txtS_Pavimento_ZNR.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_ZNR)
+        txtS_Coperture_Esterno.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_Esterno)
+        txtS_Coperture_ZNR.Value = ui.Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_ZNR)
         lblSuperficieTOT.Text = String.Format("Superficie disperdente complessiva: <b>{0}</b> m²", ui.Superficie_2013.ToString(Formattazione.FormatArea))
         ui = Nothing
 
@@ -299,17 +299,17 @@ Friend Class ctrWizard_Generali
         Dim elenco As New List(Of String)
         elenco.Clear()
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.__PREDEFINITO))
-        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.CASA_DI_CURA))
-        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.CASE_PER_FERIE))
+        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_3))
+        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_1_3))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.COMPLESSO_PRODUTTIVO))
-        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.CONVITTI))
+        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_1_2))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.EDIFICIO_ALIMENTATO_RETE_TERMICA))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.EDIFICIO_DI_NUOVA_COSTRUZIONE))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.EDIFICIO_VINCOLATO))
-        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.OSPEDALI))
+        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_3))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.PARROCCHIA))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.RIFUGI))
-        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.PALESTRE))
+        elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.E_6_2))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.STRUTTURE_STAGIONALI))
         elenco.Add(clDati.CLASSIFICAZIONE_Da_Enum_a_String(clProgetto.E_CLASSIFICAZIONE.CASA_DI_RIPOSO))
         ' The items are built with the same enum-to-text conversion used by New_Load and Registra.
@@ -374,11 +374,11 @@ Friend Class ctrWizard_Generali
         'superficie disperdente
         With Archivi.ClGlobal.edificio.UnitàImmobiliari.Item(0)
             .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ESTERNO) = txtS_Parete_Esterno.Value
-            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PARETE_ADIACENTE_ZNR) = txtS_Parete_ZNR.Value
-            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_PARETE_ESTERNO) = txtS_Pavimento_Esterno.Value
-            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.PAVIMENTO_PARETE_ZNR) = txtS_Pavimento_ZNR.Value
-            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.SOFFITTO_PARETE_ESTERNO) = txtS_Coperture_Esterno.Value
-            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.SOFFITTO_PARETE_ZNR) = txtS_Coperture_ZNR.Value
+            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Parete_ZNR) = txtS_Parete_ZNR.Value
+            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_Esterno) = txtS_Pavimento_Esterno.Value
+            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Pavimento_ZNR) = txtS_Pavimento_ZNR.Value
+            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_Esterno) = txtS_Coperture_Esterno.Value
+            .Superfici.Superfici.Item(Archivi.Edificio.clSuperficie.TIPO_SUP.Coperture_ZNR) = txtS_Coperture_ZNR.Value
             ' The stored total is recomputed from the six values just written, so it matches the
             ' live label.
             .Superficie_2013 = .Superfici.SuperficieTotale

@@ -174,33 +174,33 @@ Public Class clCASACLIMA_PRO_DatiOggetto
 		On Error Resume Next
 
 		Select Case Classificazione
-			Case clProgetto.E_CLASSIFICAZIONE.E1abitazione, clProgetto.E_CLASSIFICAZIONE.E2ufficio
+			Case clProgetto.E_CLASSIFICAZIONE.E_1_1, clProgetto.E_CLASSIFICAZIONE.E_2
 				' E1 and E2 both map to residential. More than two units in the building gives the
 				' multi-family code.
 				If clGlobal.edificio.UnitàImmobiliari.Count > 2 Then Return E_DESTINAZIONE_USO.E1_1_AbitativoPlurifamialiare
 				Return E_DESTINAZIONE_USO.E1_1_Abitativo
-			Case clProgetto.E_CLASSIFICAZIONE.E3alberghi
+			Case clProgetto.E_CLASSIFICAZIONE.E_1_3
 				Return E_DESTINAZIONE_USO.E1_3_Hotel
-			Case clProgetto.E_CLASSIFICAZIONE.E4scuole
+			Case clProgetto.E_CLASSIFICAZIONE.E_7
 				If clGlobal.prog.EdificioPubblico Then Return E_DESTINAZIONE_USO.E2_Pubblico
 				Return E_DESTINAZIONE_USO.E2_Uffici
 			Case clProgetto.E_CLASSIFICAZIONE.E5ospedali
 				Return E_DESTINAZIONE_USO.E3_Ospedale
-			Case clProgetto.E_CLASSIFICAZIONE.E6cinema_teatri
+			Case clProgetto.E_CLASSIFICAZIONE.E_4_1
 				Return E_DESTINAZIONE_USO.E4_1_Cinema
-			Case clProgetto.E_CLASSIFICAZIONE.E7_bibliotecheEmusei
+			Case clProgetto.E_CLASSIFICAZIONE.E_4_2
 				Return E_DESTINAZIONE_USO.E4_2_Museo
-			Case clProgetto.E_CLASSIFICAZIONE.E10ristoranti
+			Case clProgetto.E_CLASSIFICAZIONE.E_4_3
 				Return E_DESTINAZIONE_USO.E4_3_Ristorante
-			Case clProgetto.E_CLASSIFICAZIONE.E9edificiadibitiavenditadettaglio
+			Case clProgetto.E_CLASSIFICAZIONE.E_5
 				Return E_DESTINAZIONE_USO.E5_Commerciale
-			Case clProgetto.E_CLASSIFICAZIONE.E11piscine
+			Case clProgetto.E_CLASSIFICAZIONE.E_6_1
 				Return E_DESTINAZIONE_USO.E6_1_Piscine
-			Case clProgetto.E_CLASSIFICAZIONE.E12palestre, clProgetto.E_CLASSIFICAZIONE.E_I_palestre
+			Case clProgetto.E_CLASSIFICAZIONE.E_6_2, clProgetto.E_CLASSIFICAZIONE.E_6_2
 				Return E_DESTINAZIONE_USO.E6_2_Palestre
-			Case clProgetto.E_CLASSIFICAZIONE.E6_scuole
+			Case clProgetto.E_CLASSIFICAZIONE.E_7
 				Return E_DESTINAZIONE_USO.E7_Scuole
-			Case clProgetto.E_CLASSIFICAZIONE.E_industrial
+			Case clProgetto.E_CLASSIFICAZIONE.E_8
 				' A classification with no case returns the enum default 0, which is not a member
 				' of E_DESTINAZIONE_USO.
 				Return E_DESTINAZIONE_USO.E8_Industriale
@@ -333,7 +333,7 @@ Public Class clCASACLIMA_PRO_Dispersioni
 						If Not DaCalcolare.Contains(d.IDStruttura) Then   '' si potrebbe usare la modalit+ per vetri=riferimento  per le altre no
 							Dim strutt As Opaca = Me.Opaca(d.IDStruttura)
 							Select Case strutt.TipoOpaca
-								Case Archivi.Elementi.Opaca.E_TIPO.Solaio_controterra, Archivi.Elementi.Opaca.E_TIPO.Pavimento_controterra, Archivi.Elementi.Opaca.E_TIPO.CASSONETTO, Archivi.Elementi.Opaca.E_TIPO.Solaio_legno
+								Case Archivi.Elementi.Opaca.E_TIPO.CONTROTERRA, Archivi.Elementi.Opaca.E_TIPO.CONTROTERRA, Archivi.Elementi.Opaca.E_TIPO.CASSONETTO, Archivi.Elementi.Opaca.E_TIPO.Solaio
 									'Passa oltre   I solai non vengono trattati
 								Case Else
 									DaCalcolare.Add(d.IDStruttura)
@@ -359,12 +359,12 @@ Public Class clCASACLIMA_PRO_Dispersioni
 								' all.
 								Case clGlobal.E_VERSO.Ovest, clGlobal.E_VERSO.Est
 									Dim opaca_lr As Opaca = Me.Opaca(d.IDStruttura)
-									If opaca_lr.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.partizzaninternanonriscaldata OrElse opaca_lr.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.solaiointernonriscaldato Then
+									If opaca_lr.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.partizzaninternanonriscaldata OrElse opaca_lr.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.Solaio_interno Then
 										ListaInterno.Add(d)
 									End If
 								Case clGlobal.E_VERSO.Terreno
 									ListaTerreno.Add(d)
-								Case clGlobal.E_VERSO.ZonaNR, clGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
+								Case clGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, clGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
 									ListaZNR.Add(d)
 							End Select
 						End If

@@ -50,7 +50,7 @@ Namespace CASACLIMA_PRO
                         If ClGlobal.VERSO_DaStringaAEnum(_wd.Verso) = ClGlobal.E_VERSO.AltriAmbienti Then Continue For
 
                         _opaca = Me.Opaca(_wd.IDStruttura)
-                        If _opaca.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO._Trasparente OrElse
+                        If _opaca.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.VETRO OrElse
                             _opaca.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO._CasaClimaPRO_Ignora Then Continue For
                     End If
 

@@ -132,7 +132,7 @@ Namespace CASACLIMA_PRO
                                     Case Archivi.Elementi.Opaca.E_TIPO.ParOrizOrVerso
                                         ' A ParOrizOrVerso facing Interno is an internal wall and
                                         ' is left out; every other type not matched above is kept.
-                                        If ClGlobal.VERSO_DaStringaAEnum(OP.DisperdeVerso) <> ClGlobal.E_VERSO.Interno Then
+                                        If ClGlobal.VERSO_DaStringaAEnum(OP.DisperdeVerso) <> ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA Then
                                             ListaOpache.Add(OP)
                                         End If
                                     Case Else
@@ -236,31 +236,31 @@ Namespace CASACLIMA_PRO
                 Case Archivi.Elementi.Opaca.E_TIPO.ParOrizOrVerso
 
                     Select Case ClGlobal.VERSO_DaStringaAEnum(struttura.DisperdeVerso)
-                        Case E_VERSO.Esterno, E_VERSO.Sottotetto
+                        Case E_VERSO.Esterno, E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                             Return E_TIPO_STRUTTURA.PareteEsternaNonVentilata
-                        Case E_VERSO.ZR
+                        Case E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                             Return E_TIPO_STRUTTURA.PareteVsZR
-                        Case E_VERSO.Interno
+                        Case E_VERSO.LOCALE_INTERNO_ALLA_ZONA
                             Return E_TIPO_STRUTTURA.PareteInterna
-                        Case E_VERSO.Serra
+                        Case E_VERSO.SERRA_SOLARE
                             Return E_TIPO_STRUTTURA.PareteVsSerra
-                        Case E_VERSO.Autorimessa
+                        Case E_VERSO.GARAGE
                             Return E_TIPO_STRUTTURA.PareteVsVano
-                        Case E_VERSO.SottoTerra
+                        Case E_VERSO.TERRENO
                             Return E_TIPO_STRUTTURA.PareteVsTerrenoSemp
                     End Select
 
-                Case Archivi.Elementi.Opaca.E_TIPO.PavimentoEst
+                Case Archivi.Elementi.Opaca.E_TIPO.PAVIMENTO
                     Select Case ClGlobal.VERSO_DaStringaAEnum(struttura.DisperdeVerso)
-                        Case E_VERSO.Esterno, E_VERSO.Sottotetto
+                        Case E_VERSO.Esterno, E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                             Return E_TIPO_STRUTTURA.PavimentoEsternoNonVentilato
-                        Case E_VERSO.ZR
+                        Case E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                             Return E_TIPO_STRUTTURA.PavimentoVsZR
-                        Case E_VERSO.Interno
+                        Case E_VERSO.LOCALE_INTERNO_ALLA_ZONA
                             Return E_TIPO_STRUTTURA.SolaioInterno
-                        Case E_VERSO.Serra, E_VERSO.Autorimessa
+                        Case E_VERSO.SERRA_SOLARE, E_VERSO.GARAGE
                             Return E_TIPO_STRUTTURA.PavimentoVsVano
-                        Case E_VERSO.SottoTerra
+                        Case E_VERSO.TERRENO
                             If struttura.indexACvsTerreno = Archivi.Elementi.Opaca.E_TIPOLOGIA_VSTERRENO.Vespaio Then
                                 Return E_TIPO_STRUTTURA.PavimentoVsVespaioSemp
                             Else
@@ -268,16 +268,16 @@ Namespace CASACLIMA_PRO
                             End If
                     End Select
 
-                Case Archivi.Elementi.Opaca.E_TIPO.SoffittoInt
+                Case Archivi.Elementi.Opaca.E_TIPO.SOFFITTO
 
                     Select Case ClGlobal.VERSO_DaStringaAEnum(struttura.DisperdeVerso)
-                        Case E_VERSO.Esterno, E_VERSO.Sottotetto, E_VERSO.SottoTerra
+                        Case E_VERSO.Esterno, E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE, E_VERSO.TERRENO
                             Return E_TIPO_STRUTTURA.SoffittoEsternoNonVentilato
-                        Case E_VERSO.ZR
+                        Case E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                             Return E_TIPO_STRUTTURA.SoffittoVsZR
-                        Case E_VERSO.Interno
+                        Case E_VERSO.LOCALE_INTERNO_ALLA_ZONA
                             Return E_TIPO_STRUTTURA.SolaioInterno
-                        Case E_VERSO.Serra, E_VERSO.Autorimessa
+                        Case E_VERSO.SERRA_SOLARE, E_VERSO.GARAGE
                             Return E_TIPO_STRUTTURA.SoffittoVsVano
                     End Select
 

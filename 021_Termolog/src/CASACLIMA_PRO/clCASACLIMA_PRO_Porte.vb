@@ -73,7 +73,7 @@ Public Class clCASACLIMA_PRO_Porte
 								 Archivi.ClGlobal.E_VERSO.Altro
 								ListaPorteEsterno.Add(Dispersione)
 							' Doors toward ground or Provenienza are not listed.
-							Case Archivi.ClGlobal.E_VERSO.Terra,
+							Case Archivi.ClGlobal.E_VERSO.TERRENO,
 								 Archivi.ClGlobal.E_VERSO.Provenienza
 							Case Archivi.ClGlobal.E_VERSO.Nessuno
 								'Nessun elemento

@@ -37,13 +37,13 @@ Partial Public Class Attestato
         ' category, always yields 13.
         If c.Id > 0 Then
             Select Case c.Categoria
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ALTRICOMBUSTIBILI : Return 1
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.BIOMASSELEGNO : Return 14
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Altro : Return 1
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida : Return 14
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica : Return 2
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.CARBONE : Return 15
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASOLIO : Return 5
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale : Return 0
-                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GASNATURALEKM : Return 11
+                Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Gas_naturale : Return 11
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.GPL : Return 3
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.ASSENTE : Return 5
                 Case TERMOLOG.Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida : Return 1

@@ -73,7 +73,7 @@ Partial Public Class Attestato
 
         ' This check reads the class fields risultati_2013 and the global project ClGlobal.prog,
         ' not the prg parameter. Those fields must be set before this call.
-        If risultati_2013.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.edificioScolastico Then
+        If risultati_2013.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_7 Then
             If IsNothing(ClGlobal.prog.codiceEdificioScolastico) OrElse ClGlobal.prog.codiceEdificioScolastico = String.Empty Then
                 txt.AppendLine(" • Manca il codice edificio scolastico. Vai nel menu Relazione e compila il campo nella sezione ""Dati aggiuntivi per la compilazione dell'APE e AQE""")
             Else
@@ -240,11 +240,11 @@ Partial Public Class Attestato
                 ConvertiCategoria = 3
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.altro_Gas_Gasolio_Elettrico
                 ConvertiCategoria = 0
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_di_calore_aria_aria
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 'impossibile che un generatore del genere si trovi nel XML prodotto da termolog
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.INDEFINITO
                 ConvertiCategoria = 20
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompaDiCaloreGeotermica
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 ' DirectCast requires the object to really be a clPompaDiCalore. If the cast
                 ' fails, the error is passed over and the result stays 0.
                 Dim genOPC = DirectCast(tipo, clPompaDiCalore)
@@ -290,7 +290,7 @@ Partial Public Class Attestato
                             ConvertiCategoria = 4
                     End Select
                 End If
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompaDiCaloreAriaAcqua
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Return 8
             Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                 ConvertiCategoria = 19
@@ -348,7 +348,7 @@ Partial Public Class Attestato
                             TipoXMLAPE = 1
                         End If
                 End Select
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompaDiCaloreAriaAcqua
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Dim generatore = DirectCast(gen, clPompaDiCalore)
                 ' For air-to-water heat pumps, Acqua gives 9 or 11 and Terra gives 8 or 10. A
                 ' FonteEnergia outside 0–7 leaves 0.
@@ -368,7 +368,7 @@ Partial Public Class Attestato
                                 TipoXMLAPE = 10
                         End Select
                 End Select
-            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.pompaDiCaloreGeotermica
+            Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                 Dim generatore = DirectCast(gen, clPompaDiCalore)
                 ' For geothermal heat pumps, endothermic units use codes 12–15 and the others use
                 ' codes 4–7. The split follows the same fluid and source rule.

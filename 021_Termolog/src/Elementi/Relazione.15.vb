@@ -56,7 +56,7 @@ Partial Public Class Relazione
         Select Case singoloServizio
             Case E_SINGOLO_SERVIZIO.H : ce = Edificio.CENTRALIZZATO_Riscaldamento
             Case E_SINGOLO_SERVIZIO.W : ce = Edificio.CENTRALIZZATO_ACS
-            Case E_SINGOLO_SERVIZIO.Cond : ce = Edificio.CENTRALIZZATO_Raffrescamento
+            Case E_SINGOLO_SERVIZIO.C : ce = Edificio.CENTRALIZZATO_Raffrescamento
             ' Lighting takes the heating centralization flag, since no separate flag is read for
             ' it here. Changing the heating setting also moves lighting between the two branches.
             Case E_SINGOLO_SERVIZIO.L : ce = Edificio.CENTRALIZZATO_Riscaldamento
@@ -86,7 +86,7 @@ Partial Public Class Relazione
                                 ' value of 36 in a month adds 10 to that month.
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
                             End Select
@@ -101,7 +101,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GAS_NATURALE(i)
                         End Select
@@ -113,7 +113,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GASOLIO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GASOLIO(i)
                         End Select
@@ -125,7 +125,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_GPL(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_GPL(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_GPL(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_GPL(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_GPL(i)
                         End Select
@@ -138,7 +138,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_OLIO_COMBUSTIBILE(i)
                         End Select
@@ -151,7 +151,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_SOLIDA(i)
                         End Select
@@ -163,7 +163,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERISCALDAMENTO(i)
                         End Select
@@ -176,7 +176,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_CARBONE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_CARBONE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_CARBONE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_CARBONE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_CARBONE(i)
                         End Select
@@ -188,7 +188,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                         End Select
@@ -201,7 +201,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                         End Select
@@ -214,7 +214,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qdel_i_TELERAFFRESCAMENTO(i)
                         End Select
@@ -227,7 +227,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qos_POMPE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qos_POMPE(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qos_POMPE(i)
                         End Select
@@ -242,7 +242,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Q_sol_out(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Q_sol_out(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Q_sol_out(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Q_sol_out(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Q_sol_out(i)
                         End Select
@@ -257,7 +257,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_ren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_ren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_ren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_ren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_ren(i)
                         End Select
@@ -269,7 +269,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.Qp_nren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.Qp_nren(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.Qp_nren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.Qp_nren(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.Qp_nren(i)
                         End Select
@@ -283,7 +283,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QpTot(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QpTot(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QpTot(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QpTot(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QpTot(i)
                         End Select
@@ -297,7 +297,7 @@ Partial Public Class Relazione
                         Select Case singoloServizio
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloH_CENTRALIZZATA.QR(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloW_CENTRALIZZATA.QR(i)
-                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
+                            Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloC_CENTRALIZZATA.QR(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloL_CENTRALIZZATA.QR(i)
                             Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) = Me.Risultati_DettagliImpianto_2013.UnitaCalcoloV_CENTRALIZZATA.QR(i)
                         End Select
@@ -319,12 +319,12 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.outPhv_H_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.outPhv_W_2013.Qel_ScopertoDaPhv(i) / 3.6
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.outPhv_C_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.outPhv_L_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.outPhv_V_2013.Qel_ScopertoDaPhv(i) / 3.6
                                 ' Transport is handled only in this branch, because the flag
                                 ' selection above never marks it as centralized.
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.outPhv_T_2013.Qel_ScopertoDaPhv(i) / 3.6
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.outPhv_T_2013.Qel_ScopertoDaPhv(i) / 3.6
                             End Select
                         Next
                     Next
@@ -340,10 +340,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GAS_NATURALE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GAS_NATURALE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GAS_NATURALE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GAS_NATURALE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GAS_NATURALE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GAS_NATURALE(i)
                             End Select
                         Next
                     Next
@@ -357,10 +357,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GASOLIO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GASOLIO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GASOLIO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GASOLIO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GASOLIO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GASOLIO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GASOLIO(i)
                             End Select
                         Next
                     Next
@@ -373,10 +373,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_GPL(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GPL(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_GPL(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_GPL(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_GPL(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GPL(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_GPL(i)
                             End Select
                         Next
 
@@ -391,10 +391,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_OLIO_COMBUSTIBILE(i)
                             End Select
                         Next
 
@@ -408,10 +408,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_SOLIDA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_SOLIDA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_SOLIDA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_SOLIDA(i)
                             End Select
                         Next
                     Next
@@ -423,10 +423,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERISCALDAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_TELERISCALDAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_TELERISCALDAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_TELERISCALDAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_TELERISCALDAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_TELERISCALDAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_TELERISCALDAMENTO(i)
                             End Select
                         Next
 
@@ -439,10 +439,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_CARBONE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_CARBONE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_CARBONE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_CARBONE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_CARBONE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_CARBONE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_CARBONE(i)
                             End Select
                         Next
                     Next
@@ -453,10 +453,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_BIOMASSA_LIQUIDA_GASSOSA(i)
                             End Select
                         Next
                     Next
@@ -469,10 +469,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_RIFIUTI_SOLIDI_URBANI(i)
                             End Select
                         Next
                     Next
@@ -485,10 +485,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_TELERAFFRESCAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qdel_i_TELERAFFRESCAMENTO(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_TELERAFFRESCAMENTO(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qdel_i_TELERAFFRESCAMENTO(i)
                             End Select
                         Next
                     Next
@@ -502,10 +502,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qos_POMPE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qos_POMPE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qos_POMPE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qos_POMPE(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qos_POMPE(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qos_POMPE(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qos_POMPE(i)
                             End Select
                         Next
 
@@ -520,10 +520,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Q_sol_out(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Q_sol_out(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Q_sol_out(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Q_sol_out(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Q_sol_out(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Q_sol_out(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Q_sol_out(i)
                             End Select
                         Next
                     Next
@@ -538,10 +538,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qp_ren(i)
                             End Select
                         Next
 
@@ -555,10 +555,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.Qp_nren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.Qp_nren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.Qp_nren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.Qp_nren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.Qp_nren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.Qp_nren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.Qp_nren(i)
                             End Select
                         Next
 
@@ -571,10 +571,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : res(i) += UI.out_UnitaCalcoloH_2013.QpTot(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : res(i) += UI.out_UnitaCalcoloW_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : res(i) += UI.out_UnitaCalcoloC_2013.QpTot(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : res(i) += UI.out_UnitaCalcoloC_2013.QpTot(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : res(i) += UI.out_UnitaCalcoloL_2013.QpTot(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : res(i) += UI.out_UnitaCalcoloV_2013.QpTot(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : res(i) += UI.out_UnitaCalcoloT_2013.QpTot(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : res(i) += UI.out_UnitaCalcoloT_2013.QpTot(i)
                             End Select
                         Next
 
@@ -600,10 +600,10 @@ Partial Public Class Relazione
                             Select Case singoloServizio
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.H : fabbisogno(i) += UI.out_UnitaCalcoloH_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloH_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.W : fabbisogno(i) += UI.out_UnitaCalcoloW_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloW_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Cond : fabbisogno(i) += UI.out_UnitaCalcoloC_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloC_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.C : fabbisogno(i) += UI.out_UnitaCalcoloC_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloC_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.L : fabbisogno(i) += UI.out_UnitaCalcoloL_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloL_2013.Qp_ren(i)
                                 Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.V : fabbisogno(i) += UI.out_UnitaCalcoloV_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloV_2013.Qp_ren(i)
-                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.Img : fabbisogno(i) += UI.out_UnitaCalcoloT_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloT_2013.Qp_ren(i)
+                                Case TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO.T : fabbisogno(i) += UI.out_UnitaCalcoloT_2013.QpTot(i) : fabbisognoRinnovabile(i) += UI.out_UnitaCalcoloT_2013.Qp_ren(i)
                             End Select
                         Next
 

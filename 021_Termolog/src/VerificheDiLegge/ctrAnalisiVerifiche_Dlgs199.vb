@@ -352,7 +352,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
             End If
             For i As Integer = 0 To Cen.generatori_XML.Count - 1
                 Dim genX As Archivi.clGeneratoreBase_XML = Cen.generatori_XML(i)
-                If genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElectricHeatPump OrElse genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.gasHeatPump Then
+                If genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
                     If h Then
 
                         If genX.Serve_H = True Then Return True
@@ -384,7 +384,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
             End If
             For i As Integer = 0 To Cen.generatori_XML.Count - 1
                 Dim genX As Archivi.clGeneratoreBase_XML = Cen.generatori_XML(i)
-                If genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElectricHeatPump OrElse genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.gasHeatPump Then
+                If genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse genX.categoria = Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO Then
 
                     ' generatori_CALCOLO is read at the same index as generatori_XML, so the two
                     ' lists must match item for item.
