@@ -664,7 +664,7 @@ Namespace VerificheDiLegge
 			Dim VerificaSituazioneMateriaRiciclata As New List(Of clElementoVerificatoValorePrima)
 			'Aggiungiamo verifica peso componenti opaco riciclabile
 			Dim pesoTotaleOpache As Double = Computo.PesoOpache
-			Dim pesoOpacheRecuperato As Double = Computo.PesoOpacheRecuperato(False)
+			Dim pesoOpacheRecuperato As Double = Computo.PesoRiciclatoOpache(False)
 			Dim _verifica_opache_recuperabile As New clElementoVerificatoValorePrima
 			_verifica_opache_recuperabile.Tag = "riciclabili|" & Str(pesoTotaleOpache)
 			_verifica_opache_recuperabile.Nome = "Contenuto di materia recuperata o riciclata"
@@ -679,7 +679,7 @@ Namespace VerificheDiLegge
 			VerificaSituazioneMateriaRiciclata.Add(_verifica_opache_recuperabile)
 
 			'Aggiungiamo verifica peso componenti opaco non strutturale riciclabile
-			pesoOpacheRecuperato = Computo.PesoOpacheRecuperato(True)
+			pesoOpacheRecuperato = Computo.PesoRiciclatoOpache(True)
 			_verifica_opache_recuperabile = New clElementoVerificatoValorePrima
 			_verifica_opache_recuperabile.Tag = "non strutturali|" & Str(pesoTotaleOpache)
 			_verifica_opache_recuperabile.Nome = "Contenuto di materia recuperata o riciclata non strutturale"

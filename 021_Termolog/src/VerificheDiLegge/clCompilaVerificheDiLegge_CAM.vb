@@ -855,7 +855,7 @@ Namespace VerificheDiLegge
                 Riga = New clGriglia_VerificheRiciclato.E_RIGA_VERIFICA_MATERIALE
                 Riga.Descrizione = My.Resources.Totale
                 Riga.Peso = Computo.PesoOpache
-                Riga.PesoRiciclato = Computo.PesoMateriaRiciclata(False)
+                Riga.PesoRiciclato = Computo.PesoRiciclatoOpache(False)
                 Riga.PesoRiciclabile = Computo.PesoOpacheSeRiciclabile(False)
 
                 .Tabella_Riga_Materiale(Riga, True)
