@@ -191,7 +191,7 @@ Partial Public Class ctrTabConfronta
                     Dim sost As Boolean = False
 
                     '2023-08-03 ho sbagliato a non applicare Ig1.Interventi_SostituisciStrutture a tutte le sostituzioni 
-                    Certificazione.Sostituzione.SostituisciUnaStruttura(sost, pEdificio, pEdificio.GUID, pProgettoCorrente, nomeFileDatiDb, scenarioDaApplicare.Sostituzioni(npr))
+                    Certificazione.Sostituzione.SostituisciUnaStruttura(sost, pEdificio, pEdificio.GUID, pProgettoCorrente, nomeFileDatiDb, scenarioDaApplicare.Sostituzioni(npr), True, Nothing)
                     ' Dimensions are scaled before being passed. Example: spessore 300 becomes
                     ' 0.3, Lg 450 becomes 4.5, and altezza 270 becomes 2.7.
                     formTrm.CtrDispersioni1.Ig1.Interventi_SostituisciStrutture(pstit.IdPrima, pstit.IdDopo,
