@@ -273,7 +273,7 @@ Partial Public Class ctrDetrazioni
                     IstanzaVerifiche90.Add(ClGlobal.edificio.GUID, CALC.VerificheLegge90)
                     RisultatiCertificazione.Add(ClGlobal.edificio.GUID, CALC.RisultatiCertificazione)
                 Else
-                    For Each UI As edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
+                    For Each UI As Archivi.Edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
                         ' The same CALC instance is reused for every unit, so its condensation
                         ' checks are cleared before each run.
                         CALC.Verifiche_CONDENSA = Nothing
