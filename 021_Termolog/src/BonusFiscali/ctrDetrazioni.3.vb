@@ -389,7 +389,7 @@ Partial Public Class ctrDetrazioni
 
         ' Returns False whichever button is pressed. OK additionally asks the host to open the
         ' Zone menu.
-        If edificio.Edifici.Count = 0 Then
+        If ClGlobal.edificio.Edifici.Count = 0 Then
             Dim Messaggio As String
             Messaggio = "Per eseguire le verifiche di legge è necessaria la presenza di un edificio." & vbCrLf &
                         "Vai nel menù Zone, crea l'edificio e associagli tutte le unità immobiliari." & vbCrLf &

@@ -307,7 +307,7 @@ Partial Public Class ctrDetrazioni
             Else
                 Dim ui = ClGlobal.edificio.GetUnitàImmobiliare(ClGlobal.prog.UIBonusFiscali)
                 .Superficie = ui.Superficie_2013
-                .Classificazione = ui.DestinazioneUso(ClGlobal.prog)
+                .Classificazione = ui.function_DestinazioneUso(ClGlobal.prog)
                 .Residenziale = ui.E_Residenziale(ClGlobal.prog)
                 .CategoriaCatastaleNonPermessa = ui.Dati_Aggiuntivi.CategoriaCatastaleIs("A/1") OrElse ui.Dati_Aggiuntivi.CategoriaCatastaleIs("A/8") OrElse ui.Dati_Aggiuntivi.CategoriaCatastaleIs("A/9")
                 .NrPertinenze = 0
