@@ -342,11 +342,20 @@ Partial Public Class clPompaDiCalore
         riscaldamentoIverno = 3
         ' named by part 024 (PDC)
         REVERSIBILE = 4
+        ' used by 021 SACECertificato2016.3.vb, EstesoV5.4.vb
+        Solo_Climatizzazione = 5
+        Solo_Sanitario = 6
+        Cascata_Centralizzata_con_ACS_prioritaria = 7
+        alta_temperatura = 8
+        media_temperatura = 9
+        bassa_temperatura = 10
     End Enum
 
     Public Enum E_FluidoPompa
         x_aria = 0
         x_acqua = 1
+        ' used by 021 Elementi/Attestato.9.vb (ground source)
+        Terra = 2
     End Enum
 
     Public Enum E_EER
@@ -366,6 +375,12 @@ Partial Public Class clPompaDiCalore
         RAFF_MONOSPLIT_INVERTER = 5
         A_velocita_singola = 6
         A_2_velocita = 7
+        ' used by 021 ctrPompaDiCalore.4.vb, ctrPompaDiCalore.8.vb
+        ARIA_NATURALE = 8
+        RECUPERO_ARIA_ESTERNA = 9
+        ACQUA_GLICOLATA = 10
+        ACQUA_DI_FALDA = 11
+        SoloReversibile = 12
     End Enum
 
     Public Enum E_ScopoPompa

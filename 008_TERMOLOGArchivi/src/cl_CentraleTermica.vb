@@ -15,6 +15,8 @@ Public Class cl_CentraleTermica
         NC = 6
         ' named by 021's UNI/TS 11300 calculation
         COGENERATORE = 7
+        ' used by 021 Elementi/Attestato.9.vb (cogeneration or district heating service)
+        CHP_o_TLR = 8
     End Enum
 
     Public Sub New(ByVal _Servizio As E_SERVIZIO_Centrale_Termica)

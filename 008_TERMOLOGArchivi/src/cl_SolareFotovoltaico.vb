@@ -118,12 +118,17 @@ Public Class cl_SolareFotovoltaico
         Nuovo = 0
         Esistente = 1
         Conservato = 2
+        ' used by 021 Elementi/Attestato.5.vb
+        NonValutato = 3
+        Rimosso = 4
     End Enum
 
     Public Enum E_SEL_UI
         Tutte = 0
         Selezione = 1
         PartiComuni = 2
+        ' used by 021 Superbonus/clWizard_ConfrontaSuperbonus.vb
+        AREA_NUMERO_PANNELLI = 3
     End Enum
 
     <Xml.Serialization.XmlIgnore()>

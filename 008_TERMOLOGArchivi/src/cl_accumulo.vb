@@ -428,6 +428,8 @@ Public Class cl_Accumulo
 		REALE = 6
 		' named by 021's UNI/TS 11300 calculation
 		STANDARD = 7
+		' used by 021 VerificheDiLegge/ctrAnalisiVerifiche_Dlgs199.vb
+		IstantaneoAbbinatoCentrale = 8
 	End Enum
 
 End Class

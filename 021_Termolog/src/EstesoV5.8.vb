@@ -78,9 +78,9 @@ Partial Public Class EstesoV5
                 opaca.RetrieveFromId(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, False)
                 ' Opaque types not listed here leave tipo at its default value.
                 Select Case opaca.TipoOpaca
-                    Case Archivi.Elementi.Opaca.E_TIPO.Balcone, Archivi.Elementi.Opaca.E_TIPO.Esterna
+                    Case Archivi.Elementi.Opaca.E_TIPO.Balcone, Archivi.Elementi.Opaca.E_TIPO.PARETE
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 0
-                    Case Archivi.Elementi.Opaca.E_TIPO.Interna
+                    Case Archivi.Elementi.Opaca.E_TIPO.Muro_interno
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 1
                     Case Archivi.Elementi.Opaca.E_TIPO.Copertura, Archivi.Elementi.Opaca.E_TIPO.Spnt_Cpt
                         confineambienteclimatizzato.superficieOpaca(iopaca).tipo = 2

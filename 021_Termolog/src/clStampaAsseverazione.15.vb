@@ -133,7 +133,7 @@ Partial Public Class clStampaAsseverazione
                 ' Suspended and mixed floors take their properties from the suspended-slab
                 ' description, and every other type from the ground-contact description. Both
                 ' are read from the current report database, not through cnn.
-                If pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.soletta_sospesa OrElse pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.mista Then
+                If pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PAVIMENTO_SU_SPAZIO_AREATO_INTERCAPEDINE OrElse pav.Tipo = Archivi.Elementi.Pavimento.E_TIPO_PAVI.PIANO_INTERRATO_COSTITUITO_AMBIENTI_AFFIANCATI_RISCALDATI_E_NON Then
                     tempOpaca.RetrieveFromDescrizione(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), pav.SolettaSospesa, False, Nothing)
 
                 Else
@@ -680,7 +680,7 @@ Partial Public Class clStampaAsseverazione
                     ' ChiusuraOscurante is "SI" whenever the new window's TipoTapparella is
                     ' anything but Assente.
                     ds.Tables("serramenti").Rows.Add({telaiopost, vetropost, serraLeftPrima.Uw.ToString("N3"), dammiSuperficie(sost.IdPrima, Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA, zoneriscaldate, ui.GUID).ToString("N2"),
-                                                      telaioprima, vetroprima, serraLeftDopo.Uw.ToString("N3"), IIf(serraLeftDopo.TipoTapparella <> Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Assente, "SI", "NO"),
+                                                      telaioprima, vetroprima, serraLeftDopo.Uw.ToString("N3"), IIf(serraLeftDopo.TipoTapparella <> Archivi.Elementi.Finestra.E_TIPO_CHIUSURA.Nessuna, "SI", "NO"),
                                                       serraLeftDopo.Nome})
                 ElseIf sost.TipoStruttura = Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.zanzariera Then
 
@@ -2075,7 +2075,7 @@ Partial Public Class clStampaAsseverazione
 
             ' Only the first confbacs replacement is used. Its class and savings fill the bacs
             ' section.
-            If sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.confbacs Then
+            If sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_BACS Then
 
                 bool_incremento = True
                 bacsclass = Archivi.BACS.BACS.CLASSE_BACS_ToString(sostituzione.BACS.Output.ClasseH)

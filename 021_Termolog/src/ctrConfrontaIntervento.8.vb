@@ -92,10 +92,10 @@ Partial Public Class ctrConfrontaIntervento
                     ' 600 m3 zone gives 0.5, and 0.5 air changes give 300. A unit matching neither
                     ' case leaves both fields as they were.
                     Select Case pSostituzione.inEN_ISO_DIS_52016.UMVent
-                        Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.volume
+                        Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.MetriCubi
                             pSostituzione.inEN_ISO_DIS_52016.FreeFloatingVent_m3 = ctrScheduling1.FreeFloatingVent
                             pSostituzione.inEN_ISO_DIS_52016.FreeFloatingVent_vol = pSostituzione.inEN_ISO_DIS_52016.FreeFloatingVent_m3 / ctrScheduling1.VolumeNettoZona
-                        Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.ricambi_orari
+                        Case Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_VENT.Volumi
                             pSostituzione.inEN_ISO_DIS_52016.FreeFloatingVent_vol = ctrScheduling1.FreeFloatingVent
                             pSostituzione.inEN_ISO_DIS_52016.FreeFloatingVent_m3 = pSostituzione.inEN_ISO_DIS_52016.FreeFloatingVent_vol * ctrScheduling1.VolumeNettoZona
                     End Select
@@ -103,7 +103,7 @@ Partial Public Class ctrConfrontaIntervento
                     pSostituzione.inEN_ISO_DIS_52016.UMIGains = ctrScheduling1.UMIGains
                     ' Any gains unit other than volume is treated as per-area. Example: 1500 W
                     ' over 100 m2 useful area gives 15 W/m2, and the reverse multiplies.
-                    If pSostituzione.inEN_ISO_DIS_52016.UMIGains = Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.volume Then
+                    If pSostituzione.inEN_ISO_DIS_52016.UMIGains = Archivi.Edificio.clZR_INPUT_EN_ISO_DIS_52016.UM_GAINS.Watt Then
                         pSostituzione.inEN_ISO_DIS_52016.FreeFloatingIGains_w = ctrScheduling1.FreeFloatingIGains
                         pSostituzione.inEN_ISO_DIS_52016.FreeFloatingIGains_wm2 = pSostituzione.inEN_ISO_DIS_52016.FreeFloatingIGains_w / ctrScheduling1.SUtileZona
                     Else

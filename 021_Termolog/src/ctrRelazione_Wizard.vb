@@ -838,7 +838,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.AggettoVerticale_c = agg.AggettoVerticale_c
                                 apporto.AggettoVerticale_d = agg.AggettoVerticale_d
 
-                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.aggettoVerticaleDx
+                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_DESTRO
                                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                                 apporto.writeOnDB(conn, File_DB)
@@ -860,7 +860,7 @@ Public Class ctrRelazione_Wizard
                                 apporto.AggettoVerticale_c = agg.AggettoVerticale_c
                                 apporto.AggettoVerticale_d = agg.AggettoVerticale_d
 
-                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.aggettoVerticaleSx
+                                apporto.tipoApporto = clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                                 apporto.TipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
 
                                 apporto.writeOnDB(conn, File_DB)
@@ -1778,7 +1778,7 @@ Public Class ctrRelazione_Wizard
     ''' </summary>
     Private Sub CreaOstruzione(ByVal d As Double, ByVal h As Double, ByVal angolo As Single, ByVal testo As String, ByVal collAgg As Termolog.Archivi.Edificio.clCollezioneAggetti_11300)
         Dim o As New Archivi.Edificio.clAggetto
-        o.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.ostruzioneEsterna
+        o.tipoAggetto = Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
         o.bool_AggettiSuParete_OstruzioneDatiGeo = False
         o.OstruzioneEsterna_d = d * 100
         o.OstruzioneEsterna_h = h * 100

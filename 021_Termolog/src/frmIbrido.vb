@@ -416,7 +416,7 @@ Partial Public Class frmIbrido
 
             Select Case oGen.SistemaGenerazione
                 ' A fossil generator goes only to the heating backup combo.
-                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.GASCOMBUSTIBILEFOSSILE
+                Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.COMBUSTIONE
                     If cmbRisc_IdronicoRisc.Enabled Then TrovaElementoInCombo(obf.idSelezione, cmbRisc_IdronicoRisc)
 
                 ' A heat pump is offered to every enabled heat-pump combo. Only the combo whose

@@ -726,11 +726,11 @@ Public Class frmSI_Nuovo
                 ' The distribution method is computed by QualeDistribuzione for the service and
                 ' project, not read from a single flag. Cooling has no combined option.
                 Select Case DirectCast(pSI, cl_SistemaImpiantistico_H).DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.H, pProgettoCorrente)
-                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_tabellare
+                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                         RadioIdronico_Tabellare.Checked = True
-                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_dettagliato
+                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                         RadioIdronico_Dettagliato.Checked = True
-                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_tabellare_piu_dettagliato
+                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Tabellare_piu_Dettagliata
                         RadioIdronicoH_Tabellare_piu_Dettagliato.Checked = True
                 End Select
             Case Archivi.clDati.E_SINGOLO_SERVIZIO.W
@@ -743,9 +743,9 @@ Public Class frmSI_Nuovo
                 End If
             Case Archivi.clDati.E_SINGOLO_SERVIZIO.C
                 Select Case DirectCast(pSI, cl_SistemaImpiantistico_C).DistribuzioneIdronica.QualeDistribuzione(ClGlobal.E_SERVIZIO.C, pProgettoCorrente)
-                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_tabellare
+                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Tabellare
                         RadioIdronico_Tabellare.Checked = True
-                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.e_dettagliato
+                    Case cl_Distribuzione_SI_Acqua_H_C.E_QUALE_DISTRIBUZIONE.Solo_Dettagliata
                         RadioIdronico_Dettagliato.Checked = True
                 End Select
 

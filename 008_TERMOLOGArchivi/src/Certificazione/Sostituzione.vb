@@ -85,6 +85,10 @@ Public Class Sostituzione
         SOSTITUZIONE_VETRO_PACCHETTO_INTERNO = 32
         ' named by 021's scenario list (ctrTabConfrontaNew): an electric generator added to supply all the electricity
         GEN_AggiuntaGeneratoreElettricoADaTuttaLEnergiaElettrica = 33
+        ' used by 021 clStampaAsseverazione.15.vb, ctrConfrontaIntervento.4.vb
+        bollitorepompa = 34
+        confermainvariato = 35
+        SOSTITUZIONE_DI_UNA_COPERTURA_DI_SOTTOTETTI_NON_RISCALDATI = 36
     End Enum
 
     ''' <summary>
@@ -127,6 +131,9 @@ Public Class Sostituzione
         SERRAMENTICM = 22
         SERRAMENTI_PERIMETRO = 23
         PARETI_PILASTRI = 24
+        ' used by 021 clStampaAsseverazione.15.vb
+        tetto = 25
+        zanzariera = 26
     End Enum
 
     ''' <summary>

@@ -213,6 +213,9 @@ Namespace Edificio
             ' named by 021's envelope calculation (the flows of humidification and dehumidification)
             Umidificazione = 4
             Deumidificazione = 5
+            ' used by 021 ctrImpianto_Wizard_H.vb
+            NON_SPECIFICATO = 6
+            TermoventClimatizzazione = 7
         End Enum
 
 

@@ -21,6 +21,9 @@ Namespace Edificio
             ZR = 3
             ' named by part 021 (the buildings' summary): the zones of the building given; the project's database holds that one building, so every zone
             per_EDIFICIO = 4
+            ' used by 021 ctrImpianto_Wizard_H.vb, clStampaDiagnosiConsip.vb
+            _05_Per_TipoEdificio = 5
+            SOLO_RISCALDAMENTO = 6
         End Enum
 
         Private progettocorrente As clProgetto

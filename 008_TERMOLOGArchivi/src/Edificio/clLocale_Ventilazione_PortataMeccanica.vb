@@ -26,6 +26,8 @@ Namespace Edificio
         AspirazioneMeccanica_ARIAComburente_Locale = 4
         ' named by 021's BACS report (clStampaBACS): a heat-pump (thermodynamic) ventilation unit
         TERMODINAMICA = 5
+            ' used by 021 ctrImpianto_Wizard_H.vb (ducted, centralised)
+            CanalizzataCentralizzata = 6
         End Enum
 
         ''' <summary>

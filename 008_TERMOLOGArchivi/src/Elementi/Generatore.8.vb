@@ -22,6 +22,11 @@ Namespace Elementi
             STELLE_2
             STELLE_3
             STELLE_4
+            ' used by 021 ctrGEN_Combustione.8.vb
+            GenCombustione = 4
+            GenMistoFotovoltaico = 5
+            ModuliTecnologiciIntegrati = 6
+            PompadiCalore = 7
         End Enum
         ''' <summary>
         ''' With no access modifier, a nested Enum in VB is Public, the same as the enums marked
@@ -91,6 +96,9 @@ Namespace Elementi
             ' members the CanneFumarie program (010) names
             FUNZIONAMENTO_AD_INTERMITTENZA
             ON_OFF
+            ' used by 021 ctrGEN_Combustione.8.vb
+            aCondensazione = 6
+            Statico = 7
         End Enum
 
         Public Enum E_INSTALLAZIONE_GEN
@@ -154,6 +162,8 @@ Namespace Elementi
             SCALDA_ACQUA = 22
             SOLO_ACQUA_CALDA
             TERMOCOPPIA
+            ' used by 021 ctrImpianto_Wizard_C.vb (two-pipe generators)
+            BI_TUBO = 25
         End Enum
         Public Enum E_TIPOLOGIA_GEN
             ''' <summary>
@@ -177,6 +187,15 @@ Namespace Elementi
             ''' names and cannot tell them apart.
             ''' </summary>
             VENTILATORE_OLIO_COMBUSTIBILE_SENZA = 3
+            ' used by 021 ctrGEN_Biomassa.7.vb
+            a_giri_costanti = 4
+            a_giri_variabili = 5
+            modulante = 6
+            ' used by 021 ctrGEN_Combustione.8.vb
+            BLuminoso = 7
+            BNeriPre = 8
+            BNeriBase = 9
+            RadianteOCondenzazione = 10
         End Enum
 
         Public Enum E_TIPO_APPARECCHIO As Integer
@@ -205,6 +224,8 @@ Namespace Elementi
         Enum E_TIPO_STD_COND
             STANDARD
             CONDENSAZIONE
+            ' used by 021 ctrGEN_Combustione.8.vb
+            Stagno = 2
         End Enum
         Enum E_UTILIZZO
             RISCALDAMENTO

@@ -21,7 +21,7 @@ Namespace Elementi
         ''' Members are distinct powers of two with 2 unused, so they can be OR-ed into a mask
         ''' without overlap; new members need an unused power of two.
         ''' </summary>
-        Public Enum E_TIPO
+        Public Enum E_TIPO As Long
             QUALSIASI = 0
             PARETE = 1
             PORTA = 4
@@ -62,6 +62,18 @@ Namespace Elementi
             ' named by the structure window (021): beams and pillars list their layers from the last one back
             Pilastro = 536870912
             Trave = 1073741824
+            ' used by 021 EstesoV5.8.vb, EstesoV5.9.vb (APE export); 2^31 and up need the Long base type
+            Spnt_Cpt = 2147483648L
+            C_PARETI_CON_INTERCAPEDINE = 4294967296L
+            ' used by 021 CASACLIMA_PRO (structure types of the CasaClima sheet)
+            partizzaninternanonriscaldata = 8589934592L
+            _CasaClimaPRO_Ignora = 17179869184L
+            Cassonetto_solare = 34359738368L
+            Collettore_solare = 68719476736L
+            TorreRaffredd = 137438953472L
+            Accumulo_solare = 274877906944L
+            ParOrizOrVerso = 549755813888L
+            TettoFaldaNoVent = 1099511627776L
         End Enum
 
         Public Enum E_GAS

@@ -226,6 +226,14 @@ Namespace Elementi
 			PORTA = 3
 			CASSONETTO = 4
 			SOFFITTO = 5
+			' used by 021 EstesoV5.8.vb, EstesoV5.9.vb (APE export)
+			Balcone = 6
+			Interna = 7
+			Spnt_Cpt = 8
+			Generica = 9
+			Terreno = 10
+			Divisorio_orizzontale = 11
+			Finestra = 12
 		End Enum
 		'''<summary>Tipo di struttura</summary>
 		Public Property Tipo As E_TIPO_PRECALCOLATA

@@ -364,7 +364,7 @@ Partial Public Class ctrDetrazioni
                             For ig As Integer = 0 To cc.generatori_XML.Count - 1
                                 If cc.generatori_XML(ig).Serve_W Then
                                     Select Case cc.generatori_XML(ig).categoria
-                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.ElettricAcomputo
+                                        Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA
                                             Dim ge = CType(cc.generatori_XML(ig), clGeneratore_EnergiaElettrica)
                                             If ge.cmbTipoGeneratore = 1 Then
                                                 solowebasto = True

@@ -260,7 +260,7 @@ Public Class ctrWizard_BonusFiscali
     Private Sub WorkerSerrFinestre_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles WorkerSerr.DoWork
         On Error Resume Next
         pFinestre = New clCollezioneFinestre("")
-        pFinestre.RetrieveFromDB(Strumenti.Programma.Nome_db, ClGlobal.prog, clCollezioneFinestre.E_ORDINA.CODICE, "", False, False)
+        pFinestre.RetrieveFromDB(Strumenti.Programma.Nome_db, ClGlobal.prog, clCollezioneFinestre.E_ORDINA.codice_asc, "", False, False)
     End Sub
     Private Sub WorkerSerr_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerSerr.RunWorkerCompleted
         ' Like the opaque list, the window list is published only after the load ends, and it may

@@ -344,7 +344,7 @@ Partial Public Class Attestato
                             If Not edificio.UnitàImmobiliari(z).Dati_Aggiuntivi.InterventoSuperBonus Then Continue For
 
                             If edificio.MiniEolici.Item(a).listGUID_UI.Contains(edificio.UnitàImmobiliari.Item(z).GUID) Then
-                                If edificio.MiniEolici.Item(a).Tipo = cl_MiniEolico.E_TIPO.EolicoRete Then
+                                If edificio.MiniEolici.Item(a).Tipo = cl_MiniEolico.E_TIPO.MINIEOLICO Then
 
                                     If edificio.CENTRALIZZATO_Riscaldamento Then
                                         ' With centralised heating, each served SuperBonus unit
@@ -360,7 +360,7 @@ Partial Public Class Attestato
 
                                     le_enrinn_eolico = True
 
-                                ElseIf edificio.MiniEolici.Item(a).Tipo = cl_MiniEolico.E_TIPO.FotovoltaicoRete Then
+                                ElseIf edificio.MiniEolici.Item(a).Tipo = cl_MiniEolico.E_TIPO.FOTOVOLTAICO Then
 
                                     If edificio.CENTRALIZZATO_Riscaldamento Then
                                         dblPotNomFotAlFine = dblPotNomFotAlFine + edificio.MiniEolici.Item(a).PotNomEl * edificio.UnitàImmobiliari.Item(z).Superficie_2013 / edificio.Superficie_2013 / 1000

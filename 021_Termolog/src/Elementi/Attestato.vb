@@ -198,7 +198,7 @@ Namespace Elementi
                 If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
                     ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
                 Else
-                    ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.SOLO_GUID_UI, ClGlobal.edificio, GUID, False, False, False)
+                    ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.UI, ClGlobal.edificio, GUID, False, False, False)
                 End If
             End If
 

@@ -419,7 +419,7 @@ Public Class clWizard_ConfrontaSuperbonus
                 precalc.Codice = "PAV"
             Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA
                 precalc.Codice = "COP"
-            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOLAIO
+            Case Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
                 precalc.Codice = "SOF"
             ' Any unlisted type gets the wall prefix.
             Case Else

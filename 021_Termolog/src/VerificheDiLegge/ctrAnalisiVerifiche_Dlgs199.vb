@@ -487,20 +487,20 @@ Public Class ctrAnalisiVerifiche_Dlgs199
                             cen = leCen.Find_By_GUID_SI_H(awz.GUID_SI_H, "")
                         Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             cen = leCen.Find_By_GUID_SI_W(awz.GUID_SI_W, "")
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.WinH
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             cen = leCen.Find_By_GUID_SI(awz.GUID_SI_H, awz.GUID_SI_W, "STATODIFATTO")
                     End Select
                     If cen IsNot Nothing Then
                         accumulo = awz.Nome
                         Return True
                     End If
-                Case Archivi.cl_Accumulo.E_TIPO.AccumuloAbbinatoCentrale
+                Case Archivi.cl_Accumulo.E_TIPO.Centrale
                     Dim cen As Archivi.cl_CentraleTermica = leCen.Find(awz.GUIDCentrale)
                     If cen IsNot Nothing Then
                         accumulo = awz.Nome
                         Return True
                     End If
-                Case Archivi.cl_Accumulo.E_TIPO.AccumuloAbbinatoSolareTermico
+                Case Archivi.cl_Accumulo.E_TIPO.SolareTermico
                     ' pannelli holds only the panels loaded for this unit, so a storage linked to
                     ' another unit's panel does not match.
                     If pannelli.Where(Function(x) x.boolHoAccumulo AndAlso x.GUID_ACCUMULO = awz.GUID).Count > 0 Then
@@ -514,7 +514,7 @@ Public Class ctrAnalisiVerifiche_Dlgs199
                             cen = leCen.Find_By_GUID_SI_H(awz.GUID_SI_H, "")
                         Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                             cen = leCen.Find_By_GUID_SI_W(awz.GUID_SI_W, "")
-                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.WinH
+                        Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
                             cen = leCen.Find_By_GUID_SI(awz.GUID_SI_H, awz.GUID_SI_W, "STATODIFATTO")
                     End Select
                     If cen IsNot Nothing Then

@@ -496,7 +496,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
         PreparaPontiPerVerifica()
 
         ' Compared in lower case so the category match ignores letter case.
-        Dim categoria As String = Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.Serramento_porta.GetEnumDescription.ToLower
+        Dim categoria As String = Archivi.Elementi.PonteTermico.E_CATEGORIA_14683.SERRAMENTI.GetEnumDescription.ToLower
 
         'Cerco la categoria
         For Each ponteInVerifica In verifica.Ponti

@@ -255,6 +255,9 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       METALLO = 4
             ' named by part 024 (PDC)
             METALLO_TAGLIO_TERMICO = 5
+      ' used by 021 clStampaAsseverazione.15.vb
+      pvc_rinf_acciaio = 6
+      altre = 7
     End Enum
 
     Public Enum E_TIPO_RIVESTIMENTO_VETRO
@@ -317,6 +320,9 @@ Namespace Global.TERMOLOG.Archivi.Elementi
         VT_SL3_TT0603 = 9
         VT_SL4_TT063 = 10
         VT_SL5_TT0036 = 11
+      ' used by 021 clStampaAsseverazione.15.vb (vacuum glazing)
+      vuoto_bassoemissivo = 12
+      vuoto_normale = 13
     End Enum
 
   End Class
