@@ -844,7 +844,7 @@ Partial Public Class frmTermolog
                     style.Image = OImmaginerisp
                     style.SizeMode = PictureBoxSizeMode.Zoom
                 End With
-                DirectCast(stileCella, Syncfusion.Styles.StyleInfoBase).Dispose()
+                stileCella.Dispose()
 
                 'qui ricarica una dati slim al volo !!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!!
 

@@ -52,6 +52,10 @@ Namespace DevComponents.DotNetBar
         Public Property BorderTopColor As System.Drawing.Color
         Public Property BorderTopWidth As Integer
         Public Property BorderColor As System.Drawing.Color
+        ' named by 021 (frmConfronta_Scenario): the border's shading colour and its light (3D) edge colours
+        Public Property BorderColor2 As System.Drawing.Color
+        Public Property BorderColorLight As System.Drawing.Color
+        Public Property BorderColorLight2 As System.Drawing.Color
         Public Property BackColorGradientAngle As Integer
         Public Property TextColorSchemePart As eColorSchemePart
         Public Property TextTrimming As eStyleTextTrimming

@@ -163,6 +163,20 @@ Namespace DevComponents.DotNetBar
                 _help.Text = value
             End Set
         End Property
+        Private _buttonStyle As eWizardStyle
+        ''' <summary>The look of the footer buttons: Default as system buttons, Office2007 as flat buttons (named by 021, frmWizard_BonusFiscali).</summary>
+        Public Property ButtonStyle As eWizardStyle
+            Get
+                Return _buttonStyle
+            End Get
+            Set(value As eWizardStyle)
+                _buttonStyle = value
+                Dim fs = If(value = eWizardStyle.Office2007, System.Windows.Forms.FlatStyle.Flat, System.Windows.Forms.FlatStyle.Standard)
+                For Each b In {_back, _next, _finish, _cancel, _help}
+                    b.FlatStyle = fs
+                Next
+            End Set
+        End Property
         Public Property FormAcceptButton As eWizardFormAcceptButton
         Public Property FormCancelButton As eWizardFormCancelButton
         Public Property BackButtonText As String

@@ -31,5 +31,6 @@ Namespace DevComponents.DotNetBar
         ' named by part 007 (Antincendio)
         BorderColor = 26
         BarDockedText
+        LabelText ' used by 021 BonusFiscali/ctrWizard_BonusFiscali.Designer.vb
     End Enum
 End Namespace

@@ -35,5 +35,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         SerializeAllCells = 25
         ' named by 021's generation results grid
         ShadowTable = 26
+        SerializeCoveredRange = 27 ' used by 021 frmComputoMateriali.Designer.vb
     End Enum
 End Namespace

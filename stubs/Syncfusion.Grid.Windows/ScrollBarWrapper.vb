@@ -1,4 +1,4 @@
-' Stand-in for Syncfusion.Windows.Forms.ScrollBarWrapper: what GridControl.HScrollBar hands out; its range goes to the grid's own scroll bar, InnerScrollBar.
+' Stand-in for Syncfusion.Windows.Forms.ScrollBarWrapper: what GridControl.HScrollBar and VScrollBar hand out; its range goes to the grid's own scroll bar, InnerScrollBar.
 Namespace Syncfusion.Windows.Forms
     Public Class ScrollBarWrapper
         Public Sub New(inner As System.Windows.Forms.ScrollBar)
@@ -13,6 +13,16 @@ Namespace Syncfusion.Windows.Forms
             End Get
             Set(value As Integer)
                 InnerScrollBar.Maximum = value
+            End Set
+        End Property
+
+        ' named by 021 (ctrWizard_OCRColonne, ctrWizard_TabulaStratigrafie): whether the grid's scroll bar is enabled
+        Public Property Enabled As Boolean
+            Get
+                Return InnerScrollBar.Enabled
+            End Get
+            Set(value As Boolean)
+                InnerScrollBar.Enabled = value
             End Set
         End Property
 

@@ -4,5 +4,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property ActiveBorderColor As System.Drawing.Color
         Public Property ActiveFont As System.Drawing.Font
         Public Property InactiveFont As System.Drawing.Font
+        ' named by 021 (ctrDetrazioni, ctrCAM): text colour of the active tab when the control is disabled
+        Public Property DisabledActiveForeColor As System.Drawing.Color
     End Class
 End Namespace

@@ -29,6 +29,12 @@ Namespace TXTextControl
             Return True
         End Function
 
+        ' The row (1-based); Nothing when the table has no such row.
+        Public Function GetItem(row As Integer) As TableRow
+            If row < 1 OrElse row > Count Then Return Nothing
+            Return New TableRow(table, row)
+        End Function
+
         Public ReadOnly Property Count As Integer
             Get
                 Return table.Grid().Count

@@ -122,7 +122,7 @@ Partial Public Class ctrDetrazioni
 
         ' Colours must be set before DrawBackground and DrawInterior to take effect. The green bar
         ' is drawn afterwards so it stays on top.
-        If (drawItemInfo.State And TabItemState.Selected) > 0 Then
+        If (drawItemInfo.State And DrawItemState.Selected) > 0 Then
             drawItemInfo.BackColor = CostantiColori.GRIGIO_230
             drawItemInfo.ForeColor = CostantiColori.VERDE_BRILLANTE
         End If
@@ -130,7 +130,7 @@ Partial Public Class ctrDetrazioni
         drawItemInfo.DrawBackground()
         drawItemInfo.DrawInterior()
 
-        If ((drawItemInfo.State And TabItemState.Selected) > 0) Then
+        If ((drawItemInfo.State And DrawItemState.Selected) > 0) Then
             drawItemInfo.Graphics.DrawLine(PenBorder, drawItemInfo.Bounds.Left + 1, drawItemInfo.Bounds.Top, drawItemInfo.Bounds.Left + 1, drawItemInfo.Bounds.Bottom)
         End If
 

@@ -68,10 +68,12 @@ Namespace DevComponents.AdvTree
             End Set
         End Property
 
-        ' The tree selects one node at a time: the selected one, if any.
-        Public ReadOnly Property SelectedNodes As List(Of Node)
+        ' The tree selects one node at a time: the selected one, if any (a list in no tree: the node stays in this tree).
+        Public ReadOnly Property SelectedNodes As NodeCollection
             Get
-                Return If(SelectedNode Is Nothing, New List(Of Node), New List(Of Node) From {SelectedNode})
+                Dim r As New NodeCollection
+                If SelectedNode IsNot Nothing Then r.Add(SelectedNode)
+                Return r
             End Get
         End Property
 

@@ -17,6 +17,9 @@ Namespace DevComponents.AdvTree
         Public Property ImageAlignment As eColumnImageAlignment
         Public Property StyleNormal As String = ""
         Public Property AdvTree As AdvTree
+        ' named by 021 (BonusFiscali/ctrSostituzione): the field of the bound item the column shows (kept as set; the
+        ' stand-in tree is filled by nodes, not bound)
+        Public Property DataFieldName As String = ""
 
         ' The header's area: right of the columns before it, as wide as its width.
         Public ReadOnly Property Bounds As System.Drawing.Rectangle

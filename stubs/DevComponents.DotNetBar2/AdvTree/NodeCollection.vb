@@ -3,7 +3,8 @@ Namespace DevComponents.AdvTree
     Public Class NodeCollection
         Implements IEnumerable
 
-        Private ReadOnly _inner As System.Windows.Forms.TreeNodeCollection
+        ' The nodes of a tree or node (a TreeNodeCollection), or a plain list of nodes that stay where they are.
+        Private ReadOnly _inner As System.Collections.IList
 
         Public ReadOnly Property ParentNode As Node
 
@@ -12,9 +13,10 @@ Namespace DevComponents.AdvTree
             ParentNode = parent
         End Sub
 
-        ''' <summary>A collection of its own, in no tree (nodes kept for a list).</summary>
+        ''' <summary>A collection of its own, in no tree (nodes kept for a list): adding a node of a tree leaves it in its
+        ''' tree.</summary>
         Public Sub New()
-            Me.New(New System.Windows.Forms.TreeView().Nodes, Nothing)
+            _inner = New List(Of Node)
         End Sub
 
         Public ReadOnly Property Count As Integer
@@ -38,7 +40,14 @@ Namespace DevComponents.AdvTree
         End Function
 
         Public Sub AddRange(nodes As Node())
-            _inner.AddRange(nodes)
+            Dim t = TryCast(_inner, System.Windows.Forms.TreeNodeCollection)
+            If t IsNot Nothing Then
+                t.AddRange(nodes)
+            Else
+                For Each n In nodes
+                    _inner.Add(n)
+                Next
+            End If
         End Sub
 
         Public Sub Remove(n As Node)
@@ -69,7 +78,19 @@ Namespace DevComponents.AdvTree
 
         ' Nodes whose Name equals the key, on this level or (searchAllChildren) on every level below.
         Public Function Find(key As String, searchAllChildren As Boolean) As Node()
-            Return _inner.Find(key, searchAllChildren).OfType(Of Node)().ToArray()
+            Dim t = TryCast(_inner, System.Windows.Forms.TreeNodeCollection)
+            If t IsNot Nothing Then Return t.Find(key, searchAllChildren).OfType(Of Node)().ToArray()
+            ' a list: its nodes of that name (as a tree's, regardless of case), then those below them
+            Dim r As New List(Of Node)
+            For Each n As Node In _inner
+                If String.Equals(n.Name, key, StringComparison.OrdinalIgnoreCase) Then r.Add(n)
+            Next
+            If searchAllChildren Then
+                For Each n As Node In _inner
+                    r.AddRange(n.Nodes.Find(key, True))
+                Next
+            End If
+            Return r.ToArray()
         End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator

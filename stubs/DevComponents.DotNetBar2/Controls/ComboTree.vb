@@ -15,15 +15,26 @@ Namespace DevComponents.DotNetBar.Controls
             Return New InputButtonSettings(Me, b)
         End Function
 
-        ''' <summary>Refills the list from Nodes (each shown by its text).</summary>
+        ''' <summary>Refills the list from Nodes (each shown by its SelectedDisplayMember, else by its text).</summary>
         Public Sub RefreshItems()
             BeginUpdate()
             Items.Clear()
             For Each n In Nodes
-                Items.Add(n.Text)
+                Items.Add(TestoNodo(n))
             Next
             EndUpdate()
         End Sub
+
+        ' named by 021 (BonusFiscali/ctrSostituzione): the member of a node (a property name) whose value the box shows
+        ' for the chosen node; empty: the node's text. Used when the list is filled (RefreshItems).
+        Public Property SelectedDisplayMember As String = ""
+
+        Private Function TestoNodo(n As DevComponents.AdvTree.Node) As String
+            If String.IsNullOrEmpty(SelectedDisplayMember) Then Return n.Text
+            Dim p = GetType(DevComponents.AdvTree.Node).GetProperty(SelectedDisplayMember)
+            If p Is Nothing Then Return n.Text
+            Return Convert.ToString(p.GetValue(n, Nothing))
+        End Function
 
         Public Property SelectedNode As DevComponents.AdvTree.Node
             Get
