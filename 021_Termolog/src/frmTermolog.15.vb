@@ -499,7 +499,7 @@ Partial Public Class frmTermolog
 
             IO_AutoSave_InibisciTemporaneo(True)
 
-            Dim mtmp As New frmWizardImpianti_WizardCircuiti
+            Dim mtmp As New ArchiviUI.frmWizardImpianti_WizardCircuiti
 
             If Calcola Then mtmp.perAPESmart()
 

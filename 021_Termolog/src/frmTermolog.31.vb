@@ -951,8 +951,8 @@ Partial Public Class frmTermolog
             ' at the start of the method.
             Dim style As Syncfusion.Windows.Forms.Grid.GridStyleInfo = Grid90(i_RigaDa, nrColonna)
             style.CellType = "PictureBox"
-            Dim properties As Syncfusion.GridHelperClasses.PictureBoxStyleProperties =
-            New Syncfusion.GridHelperClasses.PictureBoxStyleProperties(style)
+            Dim properties As Strumenti.PictureBoxStyleProperties =
+            New Strumenti.PictureBoxStyleProperties(style)
             properties.Image = img
             properties.SizeMode = PictureBoxSizeMode.Zoom
             style.Dispose()

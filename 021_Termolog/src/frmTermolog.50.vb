@@ -228,7 +228,7 @@ Partial Public Class frmTermolog
                                     If cc1.Serve_SoloW Then AreaMiTE = 1
                                     If cc1.Serve_H Then
                                         ' Generator data is loaded only when not yet present.
-                                        If cc1.generatori_XML Is Nothing Then cc1.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, Nothing)
+                                        If cc1.generatori_XML Is Nothing Then cc1.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
                                         'Calcolo potenza prevalente
                                         Dim iskibrido As Boolean = cc1.SistemaIbrido(False)
                                         Dim pot As Single = 0

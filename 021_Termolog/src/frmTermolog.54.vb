@@ -543,7 +543,7 @@ Partial Public Class frmTermolog
         ' Trial copies never query the ticket service.
         If Programma.ConnessoInternet(ForceProvaNonInstallato, message) AndAlso Not Programma.IsProva Then
 
-            Dim service As New TERMOLOG.Archivi.it.logical.www.Service1
+            Dim service As New TERMOLOG.Strumenti.it.logical.www4.Service1
 
             Dim proxyServer As String = ""
             Dim UsaProxy As Boolean

@@ -253,7 +253,7 @@ Partial Public Class frmTermolog
             Programma.MessaggioDEMO()
             Exit Sub
         End If
-        Dim pFV As clCaratteristichePannelliFV
+        Dim pFV As cl_SolareFotovoltaico
 
         ' This method exits early on a missing entry. The entry is looked up again further down to
         ' get the file name.

@@ -1,6 +1,7 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridStyleInfo: one cell of a grid (or a base, row or column style): its text and look.
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridStyleInfo
+        Inherits Syncfusion.Styles.StyleInfoBase
         Private _font As GridFontInfo
 
         Public Property Text As String = ""

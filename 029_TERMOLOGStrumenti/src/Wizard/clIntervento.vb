@@ -135,6 +135,9 @@ Public Class clIntervento
                 Return Resources.intervento15_Antincendio
             Case TipoIntervento.Cic
                 Return Resources.intervento15_Cic
+            Case TipoIntervento.Riqualificazione
+                ' the final APE of a renovation (021's superbonus bar) shows the APE picture
+                Return Resources.intervento15_APE
         End Select
         Return Nothing
     End Function
