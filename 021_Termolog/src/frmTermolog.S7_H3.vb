@@ -140,4 +140,36 @@ Partial Public Class frmTermolog
         AddHandler btnStampa_CreaAPE_Superbonus.Click, AddressOf btnStampa_Superbonus_CreaAPE_Click
     End Sub
 
+    ''' <summary>
+    ''' On opening a report (step 12 of the older-file upgrade): the gas fills of glazing (UNI EN 673; materials of type
+    ''' Gas, which the glazing layers reference) that the archive has and the report's database lacks (by GUID) are
+    ''' copied into it.
+    ''' </summary>
+    Private Sub IO_ApriRelazione_VerificaPresenzaMaterialiGasUNI673()
+        On Error Resume Next
+        Dim nomi As List(Of String) = Nothing
+        Dim ids As List(Of Integer) = Nothing
+        Archivi.Elementi.clCollezioneMateriali.GetMaterialiDaTipo(Strumenti.Programma.Nome_db, Archivi.Elementi.Materiale.E_TIPO.Gas, nomi, ids)
+        If ids Is Nothing Then Exit Sub
+        For Each id As Integer In ids
+            Archivi.Elementi.clCollezioneMateriali.AggiornaRelazioneConMateriali(True, FolderTemp, False, id)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The application menu's TERMOTAB entry. No code in the program talks to TERMOTAB (TermoPAD), and the three flags
+    ''' of the call say nothing of it, so the user is told it is not available.
+    ''' </summary>
+    Private Sub TERMOPAD_Avvia(ByVal p1 As Boolean, ByVal p2 As Boolean, ByVal p3 As Boolean)
+        MsgBox("TERMOTAB non è disponibile in questa versione.", MsgBoxStyle.Information, "TERMOTAB")
+    End Sub
+
+    ''' <summary>
+    ''' Called once at start-up, after the file named on the command line is opened (or not). Neither the call nor any
+    ''' other code of the program says what "fictitious" contact it should make, for whom or where, so it makes none:
+    ''' start-up goes on as when there is nothing to add. (Left so in session 7; see the report.)
+    ''' </summary>
+    Private Sub creaAnagraficaFittizia()
+    End Sub
+
 End Class
