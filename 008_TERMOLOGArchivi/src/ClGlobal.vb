@@ -21,6 +21,8 @@ Public Class ClGlobal
         EFFETTIVO = 1
         ' named by part 012 (heat accounting: the import of a project)
         UNIFICATO = 2
+        ' used by CAM/ctrCAM.vb
+        Scenario_PDC = 3
     End Enum
     Public Enum E_COSA_CALCOLO
         Legge90_STATO_DI_FATTO = 0
@@ -76,6 +78,10 @@ Public Class ClGlobal
         ' named by 021's structure window (frm_Progetta): the limit of U for the report and for the tax deductions
         CALCOLO_NORMALE = 48
         DetrazioniSuperBonus = 49
+        ' used by CAM/ctrCAM.vb
+        EdificioCorrente = 50
+        ' used by Elementi/Attestato.vb
+        PDC_INV = 51
     End Enum
 
     Public Enum E_QUANTO_CALCOLO
@@ -152,6 +158,11 @@ Public Class ClGlobal
         NORD_OVEST = 37
         SUD_EST = 38
         SUD_OVEST = 39
+        ' used by CASACLIMA_PRO/clCASACLIMA_PRO_Controlli.vb
+        AltriAmbienti = 40
+        ' used by CASACLIMA_PRO/clCASACLIMA_PRO_Porte.vb
+        ALTRI_SPAZI = 41
+        Provenienza = 42
     End Enum
 
     Public Enum E_SERVIZIO

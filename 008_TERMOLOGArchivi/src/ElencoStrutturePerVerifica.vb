@@ -100,6 +100,8 @@ Public Class ElencoStrutturePerVerifica
     Public Enum E_COSA_VERIFICO
         VerificheDiLegge
         RegolamentoEdilizio_ComuneDiMilano
+        ' used by VerificheDiLegge/clCalcolaVerificheDiLegge_CAM.vb
+        Finestre_ggl_sh = 2
     End Enum
     Private CosaVerifico As E_COSA_VERIFICO
 

@@ -12,6 +12,10 @@ Partial Public Class clProgetto
         Organismo_Societa = 4
         ' named by 021's general-data panel (ctrHOME_DatiGenerali)
         Certificatore_ESCO = 5
+        ' used by frmAPE2015_EsportaXML.vb
+        Certificazione_APE_Advanced = 6
+        Certificazione_APE_Standard = 7
+        Certificazione_SUPERBONUS_110 = 8
     End Enum
 
     Public Shared Function DaEnumAString_TIPOLOGIA_CERTIFICAZIONE(ByVal E As E_TIPOLOGIA_CERTIFICAZIONE) As String
@@ -215,6 +219,33 @@ Partial Public Class clProgetto
         Superfici_chiare = 15                                        '< di edifici (mattoni chiari, vernici chiare, ecc.)            
         Ambiente_circostante_generico = 16                           '< costituito da case e vegetazione                                                       
         Standard = 17
+        ' used by frmOpzioni_UNI_2013.vb
+        a012 = 18
+        a012c = 19
+        a015 = 20
+        a018c = 21
+        a020c = 22
+        a022c = 23
+        a024 = 24
+        a028c = 25
+        a030 = 26
+        a035 = 27
+        a048 = 28
+        a052 = 29
+        a057 = 30
+        a086 = 31
+        a090 = 32
+        a096 = 33
+        ' used by frm_CarichiEstivi.vb
+        GhiaieVerdi = 34
+        Sabbia = 35
+        CementoMolto = 36
+        PietraGialla = 37
+        CementoCose = 38
+        Argento = 39
+        TettoVerde_GrigioScuro = 40
+        TettoBianco = 41
+        TettoVerde_GrigioMedio = 42
     End Enum
 
     Public Shared ReadOnly Property Albedo_FromStringa_ToENUM(ByVal stringaAlbedo As String) As E_ALBEDO

@@ -72,6 +72,8 @@ Partial Public Class clProgetto
         EDIFICIO_INTERO = 0
         UNITA_IMMOBILIARE = 1
         GRUPPO_UNITA = 3
+        ' used by frmAPE2015_EsportaXML.vb
+        Unita_Immobiliare_in_collegamento_satellite = 4
     End Enum
     ''' <summary>
     ''' Values follow declaration order (E_1_1 = 0 … E_8 = 13). Inserting a member in the middle
@@ -137,6 +139,21 @@ Partial Public Class clProgetto
         CATU4 = 38
         CATU5 = 39
         CATU6 = 40
+        ' used by BonusFiscali/ctrWizard_Generali.vb
+        __PREDEFINITO = 41
+        COMPLESSO_PRODUTTIVO = 42
+        EDIFICIO_ALIMENTATO_RETE_TERMICA = 43
+        EDIFICIO_DI_NUOVA_COSTRUZIONE = 44
+        EDIFICIO_VINCOLATO = 45
+        PARROCCHIA = 46
+        RIFUGI = 47
+        STRUTTURE_STAGIONALI = 48
+        CASA_DI_RIPOSO = 49
+        ' used by ctrRelazione_Wizard.vb
+        ElobSaV = 50
+        ' used by ctrZONA_2013.12.vb
+        E_NON_RESIDENZIALI = 51
+        E_E0 = 52
     End Enum
     ''' <summary>
     ''' The values 0, 1 and 2 are fixed explicitly, so reordering the members does not change
@@ -180,6 +197,8 @@ Partial Public Class clProgetto
         subCategoriaProgetto_CAT_AE_UnaOPiuUtenze = 13
         subCategoriaProgetto_CAT_AE_CondominioMultiUtenze = 14
         subCategoriaProgetto_CAT_AE_AltreUtenze = 15
+        ' used by ctrZONA_2013.12.vb
+        E_SOTTORETTANGOLARITA_EDILEa207 = 16
     End Enum
 
     Public Enum E_RIPARTIZIONE_IMPIANTO
@@ -213,6 +232,10 @@ Partial Public Class clProgetto
         POST = 10
         POST_RENDIMENTO = 11
         POST_GENERATORE = 12
+        ' used by Elementi/Attestato.9.vb
+        METODO_DLGS311_2006 = 13
+        DAMMI_SOLO_ETAGLOBALESTAGIONALE = 14
+        UNIEN_11300_2 = 15
     End Enum
 
 
@@ -366,6 +389,14 @@ Partial Public Class clProgetto
         UST = 113
         ZERO_DEMO_RICOSTRUZIONE = 114
         ZERO_DEMO_RICOSTR_ANCHE_IN_MANUT__STRAORD = 115
+        ' used by CASACLIMA_PRO/CASACLIMA_PRO.vb
+        incendio = 116
+        analisicalini = 117
+        variante = 118
+        ' used by VerificheDiLegge/clCompilaVerificheDiLegge_CAM.vb
+        Impianti = 119
+        Involucro_Impianti = 120
+        Su_richiesta_dimensionale = 121
     End Enum
 
     ''' <summary>
@@ -397,6 +428,15 @@ Partial Public Class clProgetto
         DECRETO_EPE_h2_Bonus = 35
         DECRETO_EPE_h1_ter_serramenti = 36
         D_CAPACITA_REG_DM_26_06_2015 = 37
+        ' used by frmTermolog.45.vb
+        _20 = 20
+        ' used by FrmStampaAutomatica.vb
+        Decreto_SuperBonus = 38
+        Decreto_Asseverazione_EcoBonus = 39
+        Decreto_Requisiti_FER = 40
+        Decreto_Attuativo = 41
+        Decreto_SuperBonus_office = 42
+        Decreto_SuperBonus_house = 43
     End Enum
 
     ''' <summary>

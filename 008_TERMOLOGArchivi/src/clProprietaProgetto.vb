@@ -494,6 +494,11 @@ Public Class clProprietaProgetto
         paretePerimetrale_Opaca = 80
         Vetro_Singolo = 81
         SerraSolare = 82
+        ' used by CASACLIMA_PRO/clCASACLIMA_PRO_Porte.vb
+        STRUTTURA_GEOMETRICA = 83
+        ' used by clStampaAsseverazione.15.vb
+        VENTILAZIONE_MECCANICA = 84
+        GRUPPO_VETRO = 85
     End Enum
 
     ''' <summary>The type numbers the keys of DizionarioStrutture begin with ("type|id"): a window, and the frame bridge

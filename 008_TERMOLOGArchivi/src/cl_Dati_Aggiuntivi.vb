@@ -120,12 +120,19 @@ Imports System.Xml.Serialization
         <Description("Alluminio")> Alluminio
         <Description("Plastica")> Plastica
         <Description("Altro")> Altro
+        ' used by ctrUI.3.vb
+        VETRO_METALLICO_SENZA_TAGLIO_TERMICO = 4
+        LEGNO_O_PVC = 5
+        LEGNO_METALLO = 6
+        METALLO_CON_TAGLIO_TERMICO = 7
     End Enum
     Public Enum E_Vetro_APE_Legge90
         <Description("Semplice")> Semplice
         <Description("Doppio")> Doppio
         <Description("Triplo")> Triplo
         <Description("Altro")> Altro
+        ' used by ctrUI.3.vb
+        PRIVO_DI_VETRO = 4
     End Enum
     Public Enum E_Ombreggiatura_APE_Legge90
         <Description("Persiane")> Persiane
@@ -136,6 +143,14 @@ Imports System.Xml.Serialization
         <Description("Avvolgibili PVC")> Avvolgibili_PVC
         <Description("Avvolgibili PVC coibentati")> Avvolgibili_PVC_coibentati
         <Description("Altro")> Altro
+        ' used by ctrUI.3.vb
+        TENDE_ESTERNE_CON_INTERCAPEDINE_VENTILATA = 8
+        TENDE_ESTERNE_NON_A_CONTATTO_CON_VETRO = 9
+        TENDE_INTERNE = 10
+        TENDE_ESTERNE_A_CONTATTO_CON_VETRI = 11
+        TENDE_ESTERNE_A_PARZIALE_OSCURAMENTO = 12
+        TENDE_ESTERNE_AD_ELEVATO_OSCURAMENTO = 13
+        ASSENTE = 14
     End Enum
     <XmlAttribute("e1")> Public Property Vetro_APE_Legge90 As E_Vetro_APE_Legge90 = E_Vetro_APE_Legge90.Semplice
     <XmlAttribute("e2")> Public Property Vetro_ALTRO_APE_Legge90 As String = ""

@@ -34,6 +34,9 @@ Public Module mdTipoAttivita_ACS_NonResidenziale
         Servizio_lavanderia
         Centri_benessere
         Altro
+        ' used by ctrRelazione_Wizard.vb
+        TEATRO_CINEMA_ASSEMBLEE = 17
+        TEATRO_CINEMA_ASSEMBLEE_NO_ACS = 18
     End Enum
 
 #End Region

@@ -344,7 +344,7 @@ Partial Public Class FrmStampaAutomatica
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Naevlarix.txt")
                 End Select
-            Case eDECRETO.Decreto_LOMBARDIA
+            Case eDECRETO.Legge90_LOMBARDIA
                 Select Case prog.TipoIntervento_Legge90
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Lombardia.txt")
@@ -354,7 +354,7 @@ Partial Public Class FrmStampaAutomatica
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_Lombardia.txt")
                 End Select
 
-            Case eDECRETO.Decreto_EMILIA_ROMAGNA
+            Case eDECRETO.Legge90_EMILIA_ROMAGNA
                 Select Case prog.TipoIntervento_Legge90
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_EmiliaRomagna.txt")

@@ -467,7 +467,7 @@ Partial Public Class clStampaAsseverazione
 
             ' The whole opaque chapter prints a single total, taken from the Parete
             ' intervention of this unit. Coverings and floors have no separate cost line here.
-            Dim cModTOT As Double = valoredelMassimale.Interventi(TERMOLOG.Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Parete).CostoComplessivo
+            Dim cModTOT As Double = valoredelMassimale.Interventi(TERMOLOG.Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Strutture).CostoComplessivo
             ds.Tables("CancellaOpacheTrainate").Rows.Add({cModTOT.ToString("N2")})
             doc.MailMerge.ExecuteNestedGroup(ds, array_data_source)
 
@@ -713,8 +713,8 @@ Partial Public Class clStampaAsseverazione
                 schermaturaparzTot = pScenarioSelezionatoDallUtente.RisparmioSemplificato(ui.GUID)(1)
             End If
 
-            If valoredelMassimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.SchermaturaSolare) Then
-                costoSchermature = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.SchermaturaSolare).CostoComplessivo
+            If valoredelMassimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Schermature) Then
+                costoSchermature = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Schermature).CostoComplessivo
             End If
 
             ' Shading costs are taken off the window intervention total so they aren't printed
@@ -722,7 +722,7 @@ Partial Public Class clStampaAsseverazione
             ' 12,000.00 with 2,000.00 of shading prints 10,000.00. costoSchermature is either
             ' the scenario-wide sum of shading and closure replacements or, when the
             ' SchermaturaSolare intervention exists, its total.
-            cServetriTot = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Finestra).CostoComplessivo - costoSchermature
+            cServetriTot = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Serramenti).CostoComplessivo - costoSchermature
 
             ds.Tables("CancellaSerramenti").Rows.Add({cServetriTot.ToString("N2"),
                                                                   schermaturaparzTot.ToString("N2")})
@@ -1038,7 +1038,7 @@ Partial Public Class clStampaAsseverazione
                               pScenarioSelezionatoDallUtente.RisparmioSemplificato(ui.GUID)(4)
             End If
 
-            costoSchermature = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.SchermaturaSolare).CostoComplessivo
+            costoSchermature = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Schermature).CostoComplessivo
 
             ds.Tables("CancellaSchermature").Rows.Add({costoSchermature.ToString("N2"),
                        schermaturaTot.ToString("N2")})
@@ -2302,7 +2302,7 @@ Partial Public Class clStampaAsseverazione
             Next
 
             costointervento = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico).CostoComplessivo
-            costobattetria = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.actumulo).CostoComplessivo
+            costobattetria = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Batterie).CostoComplessivo
 
             ' The storage printed is the total capacity of all listed systems, divided by the
             ' number of units served by the first one. Example: 10 × 1 over 4 units gives
@@ -2356,11 +2356,11 @@ Partial Public Class clStampaAsseverazione
         element = New DictionaryEntry("CancellaBarriere", String.Empty)
         array_data_source.Add(element)
 
-        If valoredelMassimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BARRIERE_INVISIBILI) Then
+        If valoredelMassimale.InterventoPresenteIgnoraCosto(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Barriere) Then
 
             For Each sost As Archivi.Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
                 If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_ELIMINAZIONE_BARRIERE Then
-                    Dim barriereinvis As Single = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.BARRIERE_INVISIBILI).CostoComplessivo
+                    Dim barriereinvis As Single = valoredelMassimale.Interventi(Archivi.Certificazione.MassimaleIntervento.TipoInterventoMassimale.Barriere).CostoComplessivo
                     ds.Tables("CancellaBarriere").Rows.Add({barriereinvis.ToString("N2")})
                     Exit For
                 End If

@@ -115,14 +115,14 @@ Partial Public Class clStampaInterventoSuperbonus
             Dim interventoSu_Solare As Boolean = False
 
             Select Case scenario.TipoDiIntervento
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.involucroOpaco_1
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
                     ' Any replacement counts as an opaque-envelope intervention; its Tipo is not
                     ' looked at.
                     If scenario.Sostituzioni.Count > 0 Then
                         interventoSu_EnvelopeOpaco = True
                     End If
 
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.involucroTrasparente_2
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN2
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
                             Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
@@ -134,7 +134,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         End Select
                     Next
 
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.impiantoRiscaldamento_3
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
                             Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
@@ -150,7 +150,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         End Select
                     Next
 
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.impiantoRaffrescamento_4
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
                             Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
@@ -162,7 +162,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         End Select
                     Next
 
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.altriInterventi_5
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         Select Case sost.Tipo
                             Case Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_VENTILAZIONE_MECCANICA
@@ -178,7 +178,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         End Select
                     Next
 
-                Case Archivi.Certificazione.Scenario.E_TIPO_REN.solare_6
+                Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
                     For Each sost As Archivi.Certificazione.Sostituzione In scenario.Sostituzioni
                         If sost.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
                             If sost.GUIDSolareTermico <> "" AndAlso sost.isSolareTermico Then

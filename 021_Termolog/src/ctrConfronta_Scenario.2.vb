@@ -159,7 +159,7 @@ Partial Public Class ctrConfronta_Scenario
         If cmbREN.Visible Then
             Scenario.TipoDiIntervento = getCombo()
         Else
-            Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.Interventi_Senza_REN
+            Scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.NONASSEGNATO
         End If
 
         pModificato = False

@@ -49,7 +49,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
         ' For ALL and LOCALE the previous node is kept when it still exists; ZONA always selects
         ' the calculated zone, joined with the last room GUID when one is set.
         Select Case MotoreOrario.CosaCalcolo
-            Case E_COSA_CALCOLO_ORARIO.ALL
+            Case E_COSA_CALCOLO_ORARIO.Edificio
                 If nodoUltima IsNot Nothing Then
                     SelezionaNodo(ultimaZonaSel, "")
                 Else
@@ -61,7 +61,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
                 Else
                     SelezionaNodo(MotoreOrario.GUID_UI, "")
                 End If
-            Case E_COSA_CALCOLO_ORARIO.ZONA
+            Case E_COSA_CALCOLO_ORARIO.ZR
                 If MotoreOrario.LastGUIDLocale = "" Then
                     SelezionaNodo("", MotoreOrario.GUIDZona)
                 Else

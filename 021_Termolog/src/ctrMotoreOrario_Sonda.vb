@@ -244,9 +244,9 @@ Public Class ctrMotoreOrario_Sonda
                 Return cmbSonde.AdvTree.FindNodeByName(chiavePORTA)           'nodo generico porta
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA
                 Select Case struttura.TipoOpaca
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.muritm
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePARETE)  'nodo generico parete
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.soletta
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PAVIMENTO
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePAVIMENTO)  'nodo generico pavimento
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.copertura
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCOPERTURA)  'nodo generico copertura
@@ -254,16 +254,16 @@ Public Class ctrMotoreOrario_Sonda
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePORTA)  'nodo generico porta
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.cassonetto
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCASSONETTO)
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.calda
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_SOFFITTO
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveSOFFITTO)
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveVETRO)
                 End Select
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
                 Select Case struttura.TipoPrecalcolata
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.muritm
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PARETE
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePARETE)  'nodo generico parete
-                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.soletta
+                    Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PAVIMENTO
                         Return cmbSonde.AdvTree.FindNodeByName(chiavePAVIMENTO)  'nodo generico pavimento
                     Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.copertura
                         Return cmbSonde.AdvTree.FindNodeByName(chiaveCOPERTURA)  'nodo generico copertura
@@ -276,7 +276,7 @@ Public Class ctrMotoreOrario_Sonda
                 End Select
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.finestra
                 Return cmbSonde.AdvTree.FindNodeByName(chiaveFINESTRA) 'finestra
-            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.struv_isolaterreno
+            Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO
                 Return cmbSonde.AdvTree.FindNodeByName(chiaveSTRUVSTERRENO)
             Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Ponte
                 Return cmbSonde.AdvTree.FindNodeByName(chiavePONTE)

@@ -487,7 +487,7 @@ Public Class ctrRelazione_Wizard
 
                 Select Case clGlobal.prog.Classificazione
                     Case clProgetto.E_CLASSIFICAZIONE.E_7
-                        tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.SCUOLA_GIARDINO_D) & ";"
+                        tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.Scuole_materne_asili_nido) & ";"
                         sup = zn.SupUtile
                     Case clProgetto.E_CLASSIFICAZIONE.ElobSaV
                         If CtrRelazione_Wizard_PontiTermici1.chkWObbligoServ.Checked Then
@@ -497,7 +497,7 @@ Public Class ctrRelazione_Wizard
                             tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.TEATRO_CINEMA_ASSEMBLEE_NO_ACS) & ";"
                         End If
                     Case clProgetto.E_CLASSIFICAZIONE.E_2
-                        tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.OSPEDALE_CASA_DI_CURA) & ";"
+                        tmp &= Str(E_TIPO_ATTIVITA_ACS_2013.Attivita_ospedaliera_con_penottamento) & ";"
                         sup = zn.SupUtile
                 End Select
 

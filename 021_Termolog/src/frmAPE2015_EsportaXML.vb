@@ -262,7 +262,7 @@ Public Class frmAPE2015_EsportaXML
         LookupProprietario.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Proprietario
 
         LookupCertificatore.AbilitaAggiunta = False
-        LookupCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Certificatore_APE
+        LookupCertificatore.SoggettoSuggerito = Archivi.Elementi.clAnagrafica.E_TIPO_SOGGETTO.Certificatore
 
         txtAnnoIlluminazione.Visible = Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013
         lblAnnoIlluminazione.Visible = Not ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013
@@ -417,11 +417,11 @@ Public Class frmAPE2015_EsportaXML
                             Case Archivi.Elementi.Comune.E_ID_REGIONE.ABRUZZO,
                                  (Archivi.Elementi.Comune.E_ID_REGIONE.Veneto),
                                  Archivi.Elementi.Comune.E_ID_REGIONE.SICILIA,
-                                 Archivi.Elementi.Comune.E_ID_REGIONE.Friuli,
+                                 Archivi.Elementi.Comune.E_ID_REGIONE.Friuli_Venezia_Giulia,
                                  Archivi.Elementi.Comune.E_ID_REGIONE.CALABRIA,
                                  Archivi.Elementi.Comune.E_ID_REGIONE.UMBRIA,
                                  Archivi.Elementi.Comune.E_ID_REGIONE.PUGLIA,
-                                 Archivi.Elementi.Comune.E_ID_REGIONE.EMILIAROMAGNA,
+                                 Archivi.Elementi.Comune.E_ID_REGIONE.Emilia_Romagna,
                                  Archivi.Elementi.Comune.E_ID_REGIONE.LAZIO
 
                                 With New Termolog.Elementi.Attestato(GUIDEsporta, Nothing, ClGlobal.folderTemp, frmTermolog.E_QUALE_STAMPA.SINTESI, ScenarioMigliorato, GuidScenario, s)

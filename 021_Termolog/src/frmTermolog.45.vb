@@ -452,7 +452,7 @@ Partial Public Class frmTermolog
 
         ' The summer load needs the RaffMult module. The module check runs before the project
         ' setting is even read.
-        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.RaffMult, False) Then
+        If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Estivo, False) Then
 
             If progettoCorrente.HO_CalcoloProgetto_Estivo Then
                 VisualizzaRisultati_frmFabbisogno(frmFabbisogni.E_TAB.PROGETTO_ESTIVO)
@@ -472,7 +472,7 @@ Partial Public Class frmTermolog
         If progettoCorrente.HO_CalcoloProgetto_Invernale Then
             VisualizzaRisultati_frmFabbisogno(frmFabbisogni.E_TAB.PROGETTO_INVERNALE)
         Else
-            If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.VerificaImpianti, False) Then
+            If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.Impianti, False) Then
                 MsgBox("Per vedere i risultati del carico invernale attiva il progetto invernale dal menù Relazione - Impostazioni di calcolo", MsgBoxStyle.Information, My.Resources.Attenzione)
             End If
         End If

@@ -112,6 +112,9 @@ Public Class Statistica
         TERMOLOG_CORSI_SUPERBONUS = 73
         TERMOLOG_RAPIDO_ecobonus = 74
         TERMOLOG_PLUS = 75
+        ' used by VerificheDiLegge/frmAnalisiVerifiche.vb
+        Aiuto_SelfService_Analisi_1_verifiche = 76
+        Aiuto_SUPERBONUS = 77
   End Enum
 
 

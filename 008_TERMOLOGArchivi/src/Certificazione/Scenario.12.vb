@@ -184,6 +184,28 @@ Namespace Certificazione
             ' named by 021's scenario list (ctrTabConfrontaNew): listed only for the Superbonus certifier
             <ComponentModel.Description("Nuovi interventi Superbonus")>
             REN_NuoviInterventiSuperbonus = 11
+            ' used by BonusFiscali/ctrWizard_BonusFiscali.vb
+            DATI_STAGIONALE = 12
+            FINESTRE = 13
+            ' used by Elementi/Attestato.9.vb
+            MODIFICApotenzaFVFerrarese = 14
+            modificaDelleCaratteristicheTermicheDegliInvolucri2 = 15
+            ' used by Superbonus/ctrWizard_ConfrontaSuperbonus.vb
+            GENERATORI = 16
+            ' used by clStampaInterventoSuperbonus.2.vb
+            interventiMultipli_7 = 17
+            ristrutturazioneTotale_8 = 18
+            sostPompaCaloreRisc_10 = 19
+            ' used by ctrConfrontaIntervento.4.vb and ctrConfrontaIntervento.9.vb
+            STRUTTURA = 20
+            Interventi = 21
+            ' used by ctrConfronta_Scenario.2.vb
+            Componente_Edilizio = 22
+            Chiusure_Oscuranti = 23
+            Schermature_Mobili = 24
+            Pellicole_Solari = 25
+            Sistemi_BACS = 26
+            Pannelli_Solari = 27
 
         End Enum
 

@@ -481,12 +481,25 @@ Namespace EN_ISO_DIS_52016
             <Description("Intero edificio")> Edificio = 0
             <Description("Unità immobiliare")> UI = 1
             <Description("Zona climatizzata")> ZR = 2
+            ' used by ctrMotoreOrario_Calcolo.5.vb
+            LOCALE = 3
         End Enum
         Public Enum E_CALCOLO_ORARIO
             IDEALE_POTENZA_NULLA
             IDEALE_POTENZA_INFINITA_SCHEDULE_24H
             IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
             REALE
+            ' used by ctrMotoreOrario_Calcolo.3.vb
+            E_PARZIALE = 4
+            STATICO = 5
+            ORARIO_12_mesi = 6
+            ORARIO_4_rappresentativi = 7
+            ' used by ctrMotoreOrario_DatiGenerali.vb
+            calcolo_solo_raffrescamento = 8
+            calcolo_solo_riscaldamento = 9
+            ' used by ctrMotoreOrario_StatP.vb
+            mese = 10
+            Anno = 11
         End Enum
         Public Enum E_TIPO_IMPORTAZIONE
             SoloOrizzontale = 0

@@ -297,7 +297,7 @@ Public Class ctrCAM
             ' Only the Top criteria need the hourly calculation module. Every other criterion is
             ' always allowed.
             Case clCAM.CRITERI_CAM.Prestazione_Top_2_3_2, clCAM.CRITERI_CAM.Prestazione_Top_2_4_2
-                If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.CALCOLO_ORARIO, False) Then
+                If Not Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.MotoreDinamico, False) Then
                     Return False
                 End If
         End Select
@@ -831,7 +831,7 @@ Public Class ctrCAM
         If GUID_UI = Archivi.ClGlobal.edificio.GUID Then
             MotoreOrario.CosaCalcolo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.EDIFICIO
         Else
-            MotoreOrario.CosaCalcolo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.GUID_UI
+            MotoreOrario.CosaCalcolo = Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI
             MotoreOrario.GUID_UI = GUID_UI
         End If
 

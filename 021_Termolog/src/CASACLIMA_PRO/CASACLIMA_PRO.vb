@@ -184,7 +184,7 @@ Public Class clCASACLIMA_PRO_DatiOggetto
 			Case clProgetto.E_CLASSIFICAZIONE.E_7
 				If clGlobal.prog.EdificioPubblico Then Return E_DESTINAZIONE_USO.E2_Pubblico
 				Return E_DESTINAZIONE_USO.E2_Uffici
-			Case clProgetto.E_CLASSIFICAZIONE.E5ospedali
+			Case clProgetto.E_CLASSIFICAZIONE.E_3
 				Return E_DESTINAZIONE_USO.E3_Ospedale
 			Case clProgetto.E_CLASSIFICAZIONE.E_4_1
 				Return E_DESTINAZIONE_USO.E4_1_Cinema

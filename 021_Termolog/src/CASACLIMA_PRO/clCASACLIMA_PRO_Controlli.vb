@@ -46,7 +46,7 @@ Namespace CASACLIMA_PRO
                     ' check.
                     If _wd.tipo = Archivi.Edificio.clDispersione_11300.E_TIPO_DISPERSIONE.Adiacenza Then Continue For
                     If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Continue For
-                    If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.Parete_Opaca Then
+                    If _wd.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
                         If ClGlobal.VERSO_DaStringaAEnum(_wd.Verso) = ClGlobal.E_VERSO.AltriAmbienti Then Continue For
 
                         _opaca = Me.Opaca(_wd.IDStruttura)

@@ -399,7 +399,7 @@ Public Class ctrWizard_ConfrontaSuperbonus
         Dim sc_a As New Archivi.Certificazione.Scenario(ClGlobal.edificio.GUID, ClGlobal.folderTemp)
         With sc_a
             .Descrizione = Archivi.My.Resources.Resources.Intervento_sulle_strutture_opa
-            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.INVOLUCROOPACO
+            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN1
             .ScenarioScelto192_IncludiAPE90 = True
             If WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.A) Then scenari.Add(sc_a)
         End With
@@ -431,7 +431,7 @@ Public Class ctrWizard_ConfrontaSuperbonus
         Dim sc_r As New Archivi.Certificazione.Scenario(ClGlobal.edificio.GUID, ClGlobal.folderTemp)
         With sc_r
             .Descrizione = My.Resources.Fonti_rinnovabili
-            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.FERTERMICO
+            .TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN6
             .ScenarioScelto192_IncludiAPE90 = True
             If WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.C) OrElse WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.D) Then scenari.Add(sc_r)
         End With

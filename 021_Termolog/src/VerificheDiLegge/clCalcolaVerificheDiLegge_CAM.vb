@@ -61,12 +61,12 @@ Namespace VerificheDiLegge
 			VerificheStruttureUI = Nothing
 			' Per-unit structures are built only for a per-unit certification with autonomous
 			' heating and more than one unit. Otherwise the list stays Nothing.
-			If Cosa_CERTIFICAZIONE = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UnitàImmobiliari Then
+			If Cosa_CERTIFICAZIONE = ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI Then
 				If Not Edificio.CENTRALIZZATO_Riscaldamento AndAlso Edificio.UnitàImmobiliari.Count > 1 Then
 					VerificheStruttureUI = New List(Of ElencoStrutturePerVerifica)
 					'Preparo le statture per le verifiche per ciascuna stanza calcolata
 					For Each UI As Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
-						Dim _VerificheStrutture As New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.PerUnitàImmobiliare, UI.GUID, ElencoStrutturePerVerifica.E_COSA_VERIFICO.Finestre_ggl_sh, Edificio, ProgettoCorrente, FolderTemp)
+						Dim _VerificheStrutture As New ElencoStrutturePerVerifica(ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI, UI.GUID, ElencoStrutturePerVerifica.E_COSA_VERIFICO.Finestre_ggl_sh, Edificio, ProgettoCorrente, FolderTemp)
 						_VerificheStrutture.DizionarioBtrx = DizionarioBtrx
 						_VerificheStrutture.DizionarioBtrxZNR = DizionarioBtrxZNR
 						_VerificheStrutture.PreparaPerVerifica()
@@ -288,9 +288,9 @@ Namespace VerificheDiLegge
 			Select Case MotoreOrario.CosaCalcolo
 				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Edificio
 					Return CalcolaVerifica_Top_Edificio(decreto2022)
-				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UnitàImmobiliare
+				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.UI
 					Return CalcolaVerifica_Top_UI(decreto2022, MotoreOrario.GUID_UI)
-				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.Zona
+				Case Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.E_COSA_CALCOLO_ORARIO.ZR
 					If String.IsNullOrEmpty(MotoreOrario.LastGUIDLocale) Then
 						Return CalcolaVerifica_Top_ZR(decreto2022, MotoreOrario.GUIDZona)
 					Else

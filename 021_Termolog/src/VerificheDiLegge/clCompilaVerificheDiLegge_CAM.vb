@@ -434,7 +434,7 @@ Namespace VerificheDiLegge
                 If QrW.VerificaRichiesta Then
                     Dim tabella_commento = ""
                     If ProgettoCorrente.IsEmiliaRomagna Then
-                        If ProgettoCorrente.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Ristrutturazione_Rilevante OrElse
+                        If ProgettoCorrente.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Ristrutt_Rilevante OrElse
                            (ProgettoCorrente.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Su_richiesta_dimensionale AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) Then
                             tabella_commento = "Il requisito non si applica nel caso di edifici esistenti il cui consumo standard di acqua calda sanitaria sia minore di 40 litri/giorno"
                         End If
@@ -487,7 +487,7 @@ Namespace VerificheDiLegge
                 If QrW.VerificaRichiesta Then
                     Dim tabella_commento = String.Empty
                     If ProgettoCorrente.IsEmiliaRomagna Then
-                        If ProgettoCorrente.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Ristrutturazione_Rilevante OrElse
+                        If ProgettoCorrente.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Ristrutt_Rilevante OrElse
                            (ProgettoCorrente.TipoIntervento_Legge90 = E_INTERVENTI_LEGGE90.Su_richiesta_dimensionale AndAlso Archivi.ClGlobal.prog.boolIntervento_Coinvolge_Impianto) Then
                             tabella_commento = "Il requisito non si applica nel caso di edifici esistenti il cui consumo standard di acqua calda sanitaria sia minore di 40 litri/giorno"
                         End If

@@ -58,6 +58,10 @@ Namespace Global.TERMOLOG.Archivi.BonusFiscali
 			BONUS_CASA_STRUTTURE = 25
 			BONUS_CASA_VERDE = 26
 			BONUS_DL_GRANDI_RISCHI = 27
+			' used by clStampaAsseverazione.15.vb
+			EcoSismaBonus = 28
+			' used by clStampaInterventoSuperbonus.2.vb
+			CONTO_TERMICO_15 = 29
 		End Enum
 
 		''' <summary>
