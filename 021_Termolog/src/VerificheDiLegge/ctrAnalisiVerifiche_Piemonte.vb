@@ -420,7 +420,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
                 SetMessaggio(5, strutturaU.ToString)
             Else
                 ' Bridges are recognised by comparing Tipo with the enum description text.
-                If strutturaU.Tipo = clProgetto.GetEnumDescription(clProprietaProgetto.E_TIPO_STRUTTURA.Ponte) Then
+                If strutturaU.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.Ponte.GetEnumDescription Then
                     SetMessaggio(3, strutturaU.ToString)
                 Else
                     SetMessaggio(4, strutturaU.ToString)
