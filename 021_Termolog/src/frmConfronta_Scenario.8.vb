@@ -503,7 +503,7 @@ Partial Public Class frmConfronta_Scenario
             sost.SottoTipo = 3
             ' The new GUID becomes both the system's Stato and part of its file name. This ties
             ' each system to exactly one replacement.
-            sost.StatoImpianto = Guid.NewGuid.ToString
+            sost.StatoImpianto = System.Guid.NewGuid.ToString
             sost.GUIDSolareFoto = sFoto.GUID
             ' The label uses the unit whose GUID comes first in the system's list.
             sost.DescDopo = String.Format(" [{0}]", ClGlobal.edificio.UnitàImmobiliari.Find(sFoto.listGUID_UI(0)).Nome)
