@@ -3,13 +3,26 @@ Imports TERMOLOG.Archivi
 Partial Public Class ctrTabConfronta
 
     ''' <summary>
-    ''' Reads the results of the Legge 90 calculation just run (the certification output of the selected unit for
-    ''' pGUID_SCENARIO_2013, as Calcola_SingoloScenario_CENED2 names it) and copies them into the scenario: the fields
-    ''' ending in 2 for the improved state, those ending in 1 for the current state, as the print classes do.
+    ''' Reads the results of the Legge 90 calculation just run and copies them into the scenario: the fields ending
+    ''' in 2 for the improved state, those ending in 1 for the current state, as the print classes do. The output
+    ''' is the one CalcolaIntervento2013_Legge90_SDF_Calcolato saves: keyed on GetGUID_Legge90, the scenario GUID
+    ''' for the improved state (and, for Lombardia, for the current state too), Diagnosi as the tailored flag.
     ''' </summary>
     Private Sub CalcolaIntervento2013_Legge90_LeggiRisultati(QuestoEilCalcolo_ScenarioMIGLIORATO As Boolean, ByRef Scenario As Archivi.Certificazione.Scenario)
         On Error Resume Next
-        Dim outCertificazione As New Archivi.clCertificazione_OUTPUT("", pFoldertemp, GUID_Selezionata, False, False, QuestoEilCalcolo_ScenarioMIGLIORATO, False, pGUID_SCENARIO_2013, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
+        Dim cosa_leggere As Archivi.ClGlobal.E_COSA_CALCOLO = Nothing
+        Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault(cosa_leggere)
+
+        Dim GUID_Certificazione As String = GetGUID_Legge90()
+        Dim GUID_ScenarioOutput As String = CStr(IIf(QuestoEilCalcolo_ScenarioMIGLIORATO OrElse pProgettoCorrente.IsLombardia, Scenario.GUID, ""))
+        Dim outCertificazione As New Archivi.clCertificazione_OUTPUT("", pFoldertemp, GUID_Certificazione, False, False, QuestoEilCalcolo_ScenarioMIGLIORATO, Diagnosi, GUID_ScenarioOutput, cosa_leggere, Normalizza)
+        outCertificazione.CaricaDaXML()
+        ' As the print classes do, the class and the quality indicators are worked out when the file holds none.
+        If outCertificazione.Certificazione_Legge90 Is Nothing Then
+            outCertificazione.Certificazione_Legge90 = New Archivi.clCertificazione_Immagini_Legge90_NormativaNaevlarix(outCertificazione)
+            CType(outCertificazione.Certificazione_Legge90, Archivi.clCertificazione_Immagini_Legge90_NormativaNaevlarix).Certificazione(False, False)
+        End If
+
         ' This list starts as Nothing, and the same variable goes to every energy-carrier call
         ' below. This method never reads it.
         Dim Qp_BiomassaSolida1 As List(Of Double) = Nothing
@@ -138,11 +151,11 @@ Partial Public Class ctrTabConfronta
             ' the spending limit is recalculated for all units (4 units gives
             ' RicalcolaLimiteSpesa(4)). Any other GUID is looked up as a single unit, with a
             ' limit for 1.
-            If GUID_Selezionata = Archivi.ClGlobal.edificio.GUID Then
+            If GUID_Certificazione = Archivi.ClGlobal.edificio.GUID Then
                 Scenario.ValutazioneEcobonus.DatiInput.Superficie = Archivi.ClGlobal.edificio.Superficie_2013
                 Scenario.ValutazioneEcobonus.DatiInput.RicalcolaLimiteSpesa(Archivi.ClGlobal.edificio.UnitàImmobiliari.Count)
             Else
-                Scenario.ValutazioneEcobonus.DatiInput.Superficie = Archivi.ClGlobal.edificio.UnitàImmobiliari.Find(GUID_Selezionata).Superficie_2013
+                Scenario.ValutazioneEcobonus.DatiInput.Superficie = Archivi.ClGlobal.edificio.UnitàImmobiliari.Find(GUID_Certificazione).Superficie_2013
                 Scenario.ValutazioneEcobonus.DatiInput.RicalcolaLimiteSpesa(1)
             End If
 
