@@ -201,6 +201,12 @@ Namespace Edificio
         Public Property psi As Double
         Public Property FLDm As Double
 
+        ' used by 021 clCASACLIMA_PRO_Porte: the value of tipo for an element deducted from the preceding one (an
+        ' opening), as clCASACLIMA_PRO_Finestre tests it with 3 in the same places (and the rs.tipo = 3 of Detrazione below)
+        Public Enum TIPO_ELEMENTO_DISPERDENTE
+            Porta = 3
+        End Enum
+
         Public Enum E_Tab39_TETTO
             Esposto_al_sole
             Ricoperto_di_acqua
