@@ -36,6 +36,12 @@ Public Class clTubazione
 		CALCOLATA = 19
 	End Enum
 
+	' used by 021 Relazione.2: the position of OUT.U the report's pipe table prints for the supply pipe, the first
+	' month's value, as Modello's pipe list prints OUT.U(0) in the same column
+	Public Enum E_Tipo
+		Mandata = 0
+	End Enum
+
 	Public Enum E_Disposizione_2013
 		Corrente_in_ambienti_climatizzati = 0
 		Incassata_isolata_interno = 1
