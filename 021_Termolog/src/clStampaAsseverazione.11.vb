@@ -584,7 +584,7 @@ Partial Public Class clStampaAsseverazione
 
 
         'FINESTRE su portaleEnea -------------
-        If Archivi.ClGlobal.prog.InterventiProgetto.SostituzioneSerramenti AndAlso parentListFinTrainate.Count > 0 Then
+        If Archivi.ClGlobal.prog.InterventiProgetto.Serramenti AndAlso parentListFinTrainate.Count > 0 Then
             ' Printed only when the project replaces windows and this unit has windows or doors to
             ' list.
             ds = New DataSet

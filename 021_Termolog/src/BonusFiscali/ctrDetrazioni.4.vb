@@ -248,7 +248,7 @@ Partial Public Class ctrDetrazioni
 
         With scenario.ValutazioneDetrazioni.DatiInput
 
-            .SoggettoSuperBonus = CType(ClGlobal.prog.SuperBonus_Tipo, Archivi.Certificazione.Input_ValutazioneDetrazioni.E_SOGGETTO_SUPERBONUS)
+            .SoggettoSuperBonus = CType(ClGlobal.prog.SuperBonus_Tipo, Archivi.clProgetto.E_TIPO_SUPERBONUS)
 
 
             ' A condominium needs more than one unit and the bonus target must be the whole

@@ -196,6 +196,36 @@ Namespace VerificheDiLegge
         End Function
 
         ''' <summary>
+        ''' For each hybrid plant (a condensing boiler with a heat pump, cl_CentraleTermica.SistemaIbrido), the rated
+        ''' power of its heat pumps over that of its boilers, against the limit of 0.5 (the rule ctrAnalisiVerifiche_EfficienzaGen
+        ''' explains). Tag holds the plant's GUID, which the analysis panel looks up.
+        ''' </summary>
+        Protected Function CalcolaVerifica_SistemiIbridi(guidCentrali As List(Of String)) As List(Of clElementoVerificato)
+            On Error Resume Next
+            Dim toReturn As New List(Of clElementoVerificato)
+            For Each ct As cl_CentraleTermica In GetCentrali(guidCentrali)
+                Dim centrale As New cl_CollezioneCentraleTermica
+                centrale.Add(ct)
+                Dim gens = Generatori(centrale, SoloGeneratoriOggettoIntervento)
+                If Not ct.SistemaIbrido(SoloGeneratoriOggettoIntervento) Then Continue For
+                Dim pnPdc As Double = gens.Where(Function(g) g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE OrElse
+                                                              g.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_AD_ASSORBIMENTO_A_FUOCO_DIRETTO).Sum(Function(g) CDbl(g.Pn(False, False)))
+                Dim pnCaldaie As Double = gens.OfType(Of clGeneratore_Gas_CombustibileFossile).Sum(Function(g) CDbl(g.Pn(False, False)))
+                Dim verifica As New clElementoVerificato
+                verifica.Tag = ct.GUID
+                verifica.Nome = ct.Nome
+                verifica.Descrizione = ct.Nome & " (Pn pompa di calore / Pn caldaia)"
+                verifica.Valore = If(pnCaldaie > 0, pnPdc / pnCaldaie, Double.NaN)
+                verifica.Limite = 0.5
+                verifica.Um = "-"
+                verifica.Verificato = verifica.Valore <= verifica.Limite
+                verifica.VerificaOK = verifica.NotNaN
+                toReturn.Add(verifica)
+            Next
+            Return toReturn
+        End Function
+
+        ''' <summary>
         ''' The part-load (30%) efficiency of each boiler, where that check is required.
         ''' </summary>
         Protected Function CalcolaVerifica_Caldaie_Eta30(centrali As cl_CollezioneCentraleTermica, soloOggettoIntervento As Boolean) As List(Of clElementoVerificato)

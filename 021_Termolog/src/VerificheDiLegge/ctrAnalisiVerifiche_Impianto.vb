@@ -287,7 +287,7 @@ Partial Public Class ctrAnalisiVerifiche_Impianto
                     If pdc.Serve_H = True Then
                         ' The first heating heat pump that is not ON_OFF is enough to add the 5%
                         ' reduction note.
-                        If Not (pdc.TipoFunzionamento = clPompaDiCalore.E_FUNZIONAMENTO_PDC.ON_OFF) Then
+                        If Not (pdc.TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.OnOff) Then
                             Return True
                         End If
                     End If
