@@ -743,6 +743,139 @@ Namespace VerificheDiLegge
 		End Function
 #End Region
 
+#Region "Verifiche Fattore Luce Diurna e Rapporto Aeroilluminante"
+		''' <summary>
+		''' The daylight-factor details of the rooms checked by CalcolaVerifica_Fld (one entry per regularly occupied room,
+		''' with its heat losses), kept by ctrCAM in clIstanzaCAM.Dettagli_FLDm for the print.
+		''' </summary>
+		Property Verifiche_FLDm As VerificaFLDm
+
+		''' <summary>
+		''' The heated zones with their rooms and heat losses: ZR when the caller set it, else read for the building.
+		''' </summary>
+		Private Function ZoneConLocali() As Archivi.Edificio.clCollezione_ZoneRiscaldate
+			If ZR IsNot Nothing Then Return ZR
+			Dim zone As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ProgettoCorrente, FolderTemp)
+			zone.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, Edificio, "", True, True)
+			Return zone
+		End Function
+
+		''' <summary>
+		''' One check per unit (Tag the unit's GUID), one element per regularly occupied room of the graphical input (Tag the
+		''' room's GUID): the mean daylight factor of the room, the sum of its windows' FLDm, in %, against the CAM limit of
+		''' the zone's classification. ElementiVerificati is Nothing when the unit has no room from the graphical input.
+		''' The room details go to Verifiche_FLDm.
+		''' </summary>
+		Private Function CalcolaVerifica_Fld() As List(Of clVerifica)
+			On Error Resume Next
+			Dim toReturn As New List(Of clVerifica)
+			Verifiche_FLDm = New VerificaFLDm
+			Verifiche_FLDm.Verifica_Locali = New List(Of VerificaFLDm.Locale_VerificaFLDm)
+			Dim zone = ZoneConLocali()
+
+			For Each ui In Edificio.UnitàImmobiliari
+				Dim verifica As New clVerifica
+				verifica.Tag = ui.GUID
+				verifica.VerificaRichiesta = True
+				Dim grafico As Boolean = False
+				For Each z In zone.Get_Zone_DiUI(ui.GUID)
+					For Each loc As Archivi.Edificio.clLocale_11300 In z.collLocali
+						If Not loc.Grafico Then Continue For
+						grafico = True
+						If Not loc.UsoRegolare Then Continue For
+
+						Dim dettaglio As New VerificaFLDm.Locale_VerificaFLDm
+						dettaglio.Tag = loc.GUID
+						dettaglio.UI = ui.Nome
+						dettaglio.Zona = z.Descrizione
+						dettaglio.Locale = loc.Descrizione
+						dettaglio.Dispersioni = New List(Of VerificaFLDm.Dispersione_VerificaFLDm)
+
+						Dim fldm As Double = 0
+						For Each d As Archivi.Edificio.clDispersione_11300 In loc.collDispersioni
+							If d.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then Continue For
+							Dim dd As New VerificaFLDm.Dispersione_VerificaFLDm
+							dd.Codice = d.Codice
+							dd.Nome = d.nome
+							dd.Tipologia = d.tipoStrutt
+							dd.DescrizioneTipologia = clProprietaProgetto.Stringa_TipologiaStruttura(ProgettoCorrente.IstanzaProprieta.RecuperaStruttura(d.tipoStrutt, d.IDStruttura, False))
+							If d.tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
+								' FLDm is stored as a fraction: 0.021 is 2.10%.
+								fldm += d.FLDm
+								dd.Ag = d.AVetro.ToString("N2")
+								dd.Tau = d.T.ToString("N3")
+								dd.psi = d.psi.ToString("N3")
+								dd.epsilon = d.epsilon.ToString("N3")
+								dd.Fldmperc = (d.FLDm * 100).ToString("N2")
+							Else
+								dd.riflettanza = d.Riflettanza.ToString("N3")
+								dd.Sup = d.Sm.ToString("N2")
+							End If
+							dettaglio.Dispersioni.Add(dd)
+						Next
+						Verifiche_FLDm.Verifica_Locali.Add(dettaglio)
+
+						Dim elemento As New clElementoVerificato
+						elemento.Tag = loc.GUID
+						elemento.Nome = z.Descrizione & " - " & loc.Descrizione
+						elemento.Descrizione = elemento.Nome
+						elemento.Valore = Math.Round(fldm * 100, 2)
+						elemento.Limite = md_VerificheDiLegge.LIMITE_CAM_FattoreLuceDiurna(z.Classificazione)
+						elemento.Um = "%"
+						elemento.Verificato = elemento.Valore >= elemento.Limite
+						elemento.VerificaOK = elemento.NotNaN
+						verifica.ElementiVerificati.Add(elemento)
+					Next
+				Next
+				If Not grafico Then verifica.ElementiVerificati = Nothing
+				toReturn.Add(verifica)
+			Next
+
+			Return toReturn
+		End Function
+
+		''' <summary>
+		''' One check per unit (Tag the unit's GUID), one element per regularly occupied room of the graphical input (Tag the
+		''' room's GUID): the ratio of the openable window area to the floor area (RAI of the room, in %) against the CAM
+		''' limit. ElementiVerificati is Nothing when the unit has no room from the graphical input.
+		''' </summary>
+		Private Function CalcolaVerifica_Rai() As List(Of clVerifica)
+			On Error Resume Next
+			Dim toReturn As New List(Of clVerifica)
+			Dim zone = ZoneConLocali()
+
+			For Each ui In Edificio.UnitàImmobiliari
+				Dim verifica As New clVerifica
+				verifica.Tag = ui.GUID
+				verifica.VerificaRichiesta = True
+				Dim grafico As Boolean = False
+				For Each z In zone.Get_Zone_DiUI(ui.GUID)
+					For Each loc As Archivi.Edificio.clLocale_11300 In z.collLocali
+						If Not loc.Grafico Then Continue For
+						grafico = True
+						If Not loc.UsoRegolare Then Continue For
+
+						Dim elemento As New clElementoVerificato
+						elemento.Tag = loc.GUID
+						elemento.Nome = z.Descrizione & " - " & loc.Descrizione
+						elemento.Descrizione = elemento.Nome
+						' RAI is stored as a fraction: 0.125 is 12.50%.
+						elemento.Valore = Math.Round(loc.RAI * 100, 2)
+						elemento.Limite = md_VerificheDiLegge.LIMITE_CAM_RapportoAeroIlluminante
+						elemento.Um = "%"
+						elemento.Verificato = elemento.Valore >= elemento.Limite
+						elemento.VerificaOK = elemento.NotNaN
+						verifica.ElementiVerificati.Add(elemento)
+					Next
+				Next
+				If Not grafico Then verifica.ElementiVerificati = Nothing
+				toReturn.Add(verifica)
+			Next
+
+			Return toReturn
+		End Function
+#End Region
+
 
 	End Class
 End Namespace
