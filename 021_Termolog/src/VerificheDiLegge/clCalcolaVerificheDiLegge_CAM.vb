@@ -874,6 +874,46 @@ Namespace VerificheDiLegge
 
 			Return toReturn
 		End Function
+
+		''' <summary>
+		''' One check per unit (Tag the unit's GUID), one element per zone with mechanical ventilation: the zone's n50
+		''' (air changes at 50 Pa) below the minimum CAM limit (Valore, Limite) and below the stricter one (Valore2,
+		''' Limite2), as the Trento blower-door element does.
+		''' </summary>
+		Private Function CalcolaVerifica_N50() As List(Of clVerificaDoppia)
+			On Error Resume Next
+			Dim toReturn As New List(Of clVerificaDoppia)
+			Dim zone = ZoneConLocali()
+
+			For Each ui In Edificio.UnitàImmobiliari
+				Dim verifica As New clVerificaDoppia
+				verifica.Tag = ui.GUID
+				verifica.VerificaRichiesta = True
+				For Each z In zone.Get_Zone_DiUI(ui.GUID)
+					If z.Ventilazione2013_TutteNaturali Then Continue For
+
+					Dim elemento As New clElementoVerificatoDoppio
+					elemento.Tag = z.GUID
+					elemento.Nome = z.Descrizione
+					elemento.Descrizione = z.Descrizione & " - n50 (valore minimo)"
+					elemento.Valore = z.n50
+					elemento.Limite = md_VerificheDiLegge.LIMITE_CAM_VMCn50(True)
+					elemento.Um = "1/h"
+					elemento.Verificato = elemento.Valore < elemento.Limite
+					elemento.VerificaOK = elemento.NotNaN
+					elemento.Descrizione2 = z.Descrizione & " - n50"
+					elemento.Valore2 = z.n50
+					elemento.Limite2 = md_VerificheDiLegge.LIMITE_CAM_VMCn50(False)
+					elemento.Um2 = "1/h"
+					elemento.Verificato2 = elemento.Valore2 < elemento.Limite2
+					elemento.VerificaOK2 = elemento.VerificaOK
+					verifica.ElementiVerificati.Add(elemento)
+				Next
+				toReturn.Add(verifica)
+			Next
+
+			Return toReturn
+		End Function
 #End Region
 
 
