@@ -229,13 +229,13 @@ Public Class ctrAnalisiVerifiche_Base
             ' The extra "VERIFICHE" output is loaded only when regional calculation is allowed or
             ' the certificate is the whole building; any other unit is read without it.
             If ClGlobal.prog.Permetto_CalcoloRegionale OrElse GUID_Certificazione = ClGlobal.edificio.GUID Then
-                certificazione = New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, cOtherXmlToLoad:="VERIFICHE", CosaCalcoloImpianto:=CosaCalcoloImpianto)
+                certificazione = New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, False, False, False, False, "VERIFICHE", CosaCalcoloImpianto)
             Else
-                certificazione = New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione)
+                certificazione = New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, False, False, False, False, "", CosaCalcoloImpianto)
             End If
         Else
             ' IsUI is true only when a collective scenario is set.
-            certificazione = New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, IsUI:=GUID_Scenario <> "", CosaCalcoloImpianto:=CosaCalcoloImpianto)
+            certificazione = New clCertificazione_OUTPUT("", ClGlobal.folderTemp, GUID_Certificazione, False, False, GUID_Scenario <> "", False, GUID_Scenario, CosaCalcoloImpianto)
         End If
         certificazione.CaricaDaXML()
 
