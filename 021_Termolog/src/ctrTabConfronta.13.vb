@@ -254,12 +254,12 @@ Partial Public Class ctrTabConfronta
 
 
         '"DaSILeggi.trm"
-        NomeFile = System.IO.Path.GetFileName(formTrm.Item(Prog.Permetto_CalcoloRegionale))
+        NomeFile = System.IO.Path.GetFileName(formTrm.fileRisultati_GrigliaCalcolo_XML(Prog.Permetto_CalcoloRegionale))
         pFilepath = Path.Combine(Termolog.Strumenti.Programma.Folder_Temp2, NomeFile)
         If File.Exists(pFilepath) Then
             File.Delete(pFilepath)
         End If
-        destFile = formTrm.Item(True)
+        destFile = formTrm.fileRisultati_GrigliaCalcolo_XML(True)
 
         '----- RECUPERO OUTPUT ----
         ZipSystem.DecomprimiSingoloFile(sost.FileProgetto, Termolog.Strumenti.Programma.Folder_Temp2, NomeFile, True)
