@@ -153,7 +153,7 @@ Partial Public Class frmTermolog
             Exit Sub
         End If
 
-        Edificio.clCollezione_ZoneRiscaldate.CalcolaVentilazione()
+        Archivi.Edificio.clCollezione_ZoneRiscaldate.CalcolaVentilazione()
 
         SpegniPagine()
 

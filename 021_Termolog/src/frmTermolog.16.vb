@@ -40,7 +40,7 @@ Partial Public Class frmTermolog
         ' Ctrl is read here, at click time. Holding it forces a full calculation even when
         ' auto-calculation is off, and skips the confirmation prompts.
         IsCtrlKeyPressed = (Control.ModifierKeys = Keys.Control)
-        Edificio.clCollezione_ZoneRiscaldate.CalcolaVentilazione(0)
+        Archivi.Edificio.clCollezione_ZoneRiscaldate.CalcolaVentilazione(0)
 
         'CALCOLO LE VERIFICHE
         If progettoCorrente.SuperBonus Then
