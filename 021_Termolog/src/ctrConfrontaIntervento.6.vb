@@ -22,7 +22,7 @@ Partial Public Class ctrConfrontaIntervento
         Me.SuspendLayout()
 
         If TIPO_VERSIONE = Nothing Then PQ.D_Versione_setta(Me.FindForm())
-        Dim TipoREN = pScenario.tipoScenario
+        Dim TipoREN = pTipoREN
 
         ' Resetting to -1 makes the index set further down always a real change, which the combo
         ' reports through SelectedIndexChanged, even when it equals the previous one.
