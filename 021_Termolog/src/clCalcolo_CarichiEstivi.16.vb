@@ -354,5 +354,13 @@ Partial Public Class clCalcolo_CarichiEstivi
 
     End Sub
 
+    ''' <summary>
+    ''' Table 3.22 C (array_Tabella322_C, 3 × 3 × 24 storage factors of the lighting gains), the counterpart of
+    ''' CaricaDati_Tabella_3_22_A and _B. Its values are not in this build: the sub says so in the log and leaves the
+    ''' array as it is (zeros), so the calculation goes on.
+    ''' </summary>
+    Private Sub CaricaDati_Tabella_3_22_C()
+        Strumenti.LogWriter.Log.WriteMessage("Carichi estivi: i valori della tabella 3.22 C non sono disponibili in questa versione", TraceEventType.Warning)
+    End Sub
 
 End Class

@@ -348,4 +348,13 @@ Partial Public Class clCalcolo_CarichiEstivi
 
     End Sub
 
+    ''' <summary>
+    ''' Table 3.21 with shading (array_Tabella321_Con, 8 × 3 × 24 storage factors of the solar gains through shaded
+    ''' glass), the counterpart of CaricaDati_Tabella_3_21_Senza. Its values are not in this build: the sub says so in
+    ''' the log and leaves the array as it is (zeros), so the calculation goes on without those gains.
+    ''' </summary>
+    Private Sub CaricaDati_Tabella_3_21_Con()
+        Strumenti.LogWriter.Log.WriteMessage("Carichi estivi: i valori della tabella 3.21 (vetri con ombreggiamento) non sono disponibili in questa versione", TraceEventType.Warning)
+    End Sub
+
 End Class

@@ -190,4 +190,11 @@ Partial Public Class clDiagnosiPerStampa
 
     End Sub
 
+    ''' <summary>
+    ''' Solar thermal plants of the scenario, printed as the Superbonus report prints them.
+    ''' </summary>
+    Private Sub stampaSolareTermico(fileFinale As String, ByVal pScenarioSelezionatoDallUtente As Archivi.Certificazione.Scenario)
+        clStampaInterventoSuperbonus.StampaSolareTermico_Documento(fileFinale, pScenarioSelezionatoDallUtente, pFoldertemp)
+    End Sub
+
 End Class

@@ -182,4 +182,115 @@ Partial Public Class clStampaInterventoSuperbonus
         wordTor.Save(fileFinale)
 
     End Sub
+
+    ''' <summary>
+    ''' Solar thermal counterpart of stampaSolareFotovoltaico: one section per solar thermal plant that a
+    ''' SOLARE measure of the scenario points to by GUIDSolareTermico, saved into fileFinale.
+    ''' </summary>
+    Private Sub stampaSolareTermico(ByVal fileFinale As String, ByVal pScenarioSelezionatoDallUtente As Archivi.Certificazione.Scenario)
+        StampaSolareTermico_Documento(fileFinale, pScenarioSelezionatoDallUtente, pFoldertemp)
+    End Sub
+
+    ''' <summary>
+    ''' Builds the solar thermal sections (templates Diagnosi_interventi_solare1.doc and
+    ''' Diagnosi_interventi_solare2.doc, the thermal one beside solare3 of the photovoltaic plant) from the
+    ''' plant files of 008's clSolare. Also used by clDiagnosiPerStampa.
+    ''' </summary>
+    Friend Shared Sub StampaSolareTermico_Documento(ByVal fileFinale As String, ByVal pScenarioSelezionatoDallUtente As Archivi.Certificazione.Scenario, ByVal cartella As String)
+        On Error Resume Next
+
+        Dim wordTor As New WordDocument
+        Dim listaNomiFileSolare As New List(Of String)
+        Dim listaSostituzioni As New List(Of Certificazione.Sostituzione)
+        For Each xSost As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
+            If xSost.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
+                If xSost.GUIDSolareTermico <> "" Then
+                    For index As Integer = 0 To ClGlobal.edificio.SolariTermici.Count - 1
+                        If ClGlobal.edificio.SolariTermici(index).GUID = xSost.GUIDSolareTermico Then
+                            listaNomiFileSolare.Add(Archivi.Solare.NomiFile.nomeFileSlrX_2012(cartella, ClGlobal.edificio.SolariTermici(index).GUID, xSost.StatoImpianto))
+                            listaSostituzioni.Add(xSost)
+                        End If
+                    Next
+                End If
+            End If
+        Next
+
+        Dim indexSub As Integer = -1
+        For Each nomeTemp As String In listaNomiFileSolare
+            indexSub = indexSub + 1
+            If Not File.Exists(nomeTemp) Then Continue For
+            Dim solareTh As New Archivi.Solare.clSolare(nomeTemp, Programma.Nome_dbRelazioneCorrente(cartella), cartella, False, True)
+            solareTh.Carica(True)
+
+            Dim wdTemp As WordDocument = New WordDocument
+            wdTemp.Open(Path.Combine(Folder_Templates(), "Diagnosi_interventi_solare1.doc"), FormatType.Doc)
+            wdTemp.MailMerge.RemoveEmptyGroup = True
+            wdTemp.MailMerge.RemoveEmptyParagraphs = True
+            wdTemp.MailMerge.ClearFields = True
+            wdTemp.MailMerge.MappedFields.Clear()
+            GestoreSyncfusion.AccodaFile(wdTemp, Path.Combine(Folder_Templates(), "Diagnosi_interventi_solare2.doc"), False)
+
+            Dim elencoGruppi As New ArrayList
+            Dim dsStampa As New System.Data.DataSet
+            dsStampa.Tables.Add("gSolare")
+            dsStampa.Tables("gSolare").Columns.Add("intervento", GetType(System.String))
+            elencoGruppi.Add(New DictionaryEntry("gSolare", String.Empty))
+            For Each xScenario As Certificazione.Sostituzione In pScenarioSelezionatoDallUtente.Sostituzioni
+                If xScenario.Tipo = Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO Then
+                    dsStampa.Tables("gSolare").Rows.Add(xScenario.TestoSostituzione)
+                End If
+            Next
+            wdTemp.MailMerge.ExecuteNestedGroup(dsStampa, elencoGruppi)
+
+            ' One row per collector group: gamma is the azimuth, beta the tilt, SupTot area times count.
+            dsStampa = New System.Data.DataSet
+            dsStampa.Tables.Add("TH_solare")
+            For Each col As String In {"MarcaPannTH", "ModelloPannTH", "TipoPannTH", "NumPan", "SupTot", "gamma", "beta", "ACS", "RISC"}
+                dsStampa.Tables("TH_solare").Columns.Add(col, GetType(System.String))
+            Next
+            elencoGruppi.Clear()
+            elencoGruppi.Add(New DictionaryEntry("TH_solare", String.Empty))
+            For Each p As Archivi.Solare.clSolare.SingoloPannello In solareTh.Pannelli
+                dsStampa.Tables("TH_solare").Rows.Add(solareTh.Marca, solareTh.Modello, solareTh.TipoCollettore_PerStampa, p.Numero, (p.Area * p.Numero).ToString("N2"), p.Azimut.ToString("N2"), p.Inclinazione.ToString("N2"), IIf(solareTh.SiACS, "SI", "NO"), IIf(solareTh.SiRISC, "SI", "NO"))
+            Next
+            wdTemp.MailMerge.ExecuteNestedGroup(dsStampa, elencoGruppi)
+
+            ' Monthly energy captured and converted (Qs), need for hot water + heating (Qhw) and solar fraction (f).
+            Dim mesi() As String = {"Gen", "Feb", "Mar", "Apr", "Mag", "Giu", "Lug", "Ago", "Set", "Ott", "Nov", "Dic"}
+            dsStampa = New System.Data.DataSet
+            dsStampa.Tables.Add("TH_producibilita")
+            Dim riga As New List(Of Object)
+            For Each grandezza As String In {"Qs", "Qhw", "f"}
+                Dim valori() As Single = If(grandezza = "Qs", solareTh.p_EnergiaCaptataConvertita, If(grandezza = "Qhw", solareTh.p_QhW, solareTh.p_f))
+                For m As Integer = 0 To 11
+                    dsStampa.Tables("TH_producibilita").Columns.Add(mesi(m) & grandezza, GetType(System.String))
+                    riga.Add(valori(m).ToString(If(grandezza = "f", "N2", "N1")))
+                Next
+            Next
+            dsStampa.Tables("TH_producibilita").Columns.Add("TotQs", GetType(System.String))
+            dsStampa.Tables("TH_producibilita").Columns.Add("TotQhw", GetType(System.String))
+            riga.Add(solareTh.p_EnergiaCaptataConvertita.Take(12).Sum().ToString("N1"))
+            riga.Add(solareTh.p_QhW.Take(12).Sum().ToString("N1"))
+            dsStampa.Tables("TH_producibilita").Rows.Add(riga.ToArray)
+            elencoGruppi.Clear()
+            elencoGruppi.Add(New DictionaryEntry("TH_producibilita", String.Empty))
+            wdTemp.MailMerge.ExecuteNestedGroup(dsStampa, elencoGruppi)
+
+            ' Costs, with the same fields as the photovoltaic section.
+            dsStampa = New System.Data.DataSet
+            dsStampa.Tables.Add("solare2")
+            dsStampa.Tables("solare2").Columns.Add("CostoUnitario", GetType(System.String))
+            dsStampa.Tables("solare2").Columns.Add("CostoFisso", GetType(System.String))
+            dsStampa.Tables("solare2").Columns.Add("CostoTot", GetType(System.String))
+            elencoGruppi.Clear()
+            elencoGruppi.Add(New DictionaryEntry("solare2", String.Empty))
+            dsStampa.Tables("solare2").Rows.Add(listaSostituzioni.Item(indexSub).CostoIntervento.CostoUnitario.ToString("N2"), listaSostituzioni.Item(indexSub).CostoIntervento.CostoAggiuntivo.ToString("N2"), listaSostituzioni.Item(indexSub).CostoOutput.ToString("N2"))
+            wdTemp.MailMerge.ExecuteNestedGroup(dsStampa, elencoGruppi)
+
+            GestoreSyncfusion.AccodaFile(wordTor, wdTemp, True)
+        Next
+
+        wordTor.Save(fileFinale)
+
+    End Sub
 End Class

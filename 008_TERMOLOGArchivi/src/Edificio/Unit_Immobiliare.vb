@@ -257,6 +257,22 @@ Namespace Edificio
         End Property
 
         ''' <summary>
+        ''' True when the unit's heating is centralised now, before the works: the building's heating is
+        ''' centralised and the project's interventions do not make it so (transformation of the autonomous
+        ''' plants into a centralised one, InterventiProgetto.TrasformazioneCentralizzato).
+        ''' </summary>
+        <XmlIgnore()>
+        Public ReadOnly Property CENTRALIZZATO_RiscaldamentoNow As Boolean
+            Get
+                If ClGlobal.edificio Is Nothing OrElse Not ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then Return False
+                If ClGlobal.prog IsNot Nothing AndAlso ClGlobal.prog.InterventiProgetto IsNot Nothing Then
+                    If ClGlobal.prog.InterventiProgetto.SostituzioneImpianto AndAlso ClGlobal.prog.InterventiProgetto.TrasformazioneCentralizzato Then Return False
+                End If
+                Return True
+            End Get
+        End Property
+
+        ''' <summary>
         ''' Defaults to 1, and ReadXml restores 1 when the value is missing.
         ''' </summary>
         <XmlAttribute("x23")> _

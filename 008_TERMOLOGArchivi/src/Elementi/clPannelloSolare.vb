@@ -54,6 +54,7 @@ Public Class clPannelloSolare
         COLLETTORE_TUBI_SOTTOVUOTO_ASSORBITORE_PIANO = 1
         COLLETTORE_TUBI_SOTTOVUOTO_ASSORBITORE_CIRCOLARE = 2
         COLLETTORE_PIANO_NON_VETRATO = 3
+        COLLETTORE_AD_ARIA = 4 ' used by 021 Superbonus/clWizard_ConfrontaSuperbonus.vb
     End Enum
     Public Property InclMax() As Single
     Public Property InclMin() As Single

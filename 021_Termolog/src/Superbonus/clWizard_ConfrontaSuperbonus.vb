@@ -588,13 +588,13 @@ Public Class clWizard_ConfrontaSuperbonus
                 Dim pann As New Archivi.Elementi.clPannelloSolare
                 pann.readFromDB(slr.IdCollettore, Nothing)
                 Select Case pann.Tipo
-                    Case Archivi.Elementi.clPannelloSolare.SOL_TIPO_PANNELLO_AL_TERMICO.A_LIQUIDO_SENZA_GLASS_SELETTIVO
+                    Case Archivi.Elementi.clPannelloSolare.E_TIPO_COLLETTORE.COLLETTORE_PIANO_NON_VETRATO
                         out.CostoIntervento.CostoUnitario = 1000 ' pannello liquido piano, senza selettivta
-                    Case Archivi.Elementi.clPannelloSolare.SOL_TIPO_PANNELLO_AL_TERMICO.A_LIQUIDO_A_TUBI_VUOTI
+                    Case Archivi.Elementi.clPannelloSolare.E_TIPO_COLLETTORE.COLLETTORE_TUBI_SOTTOVUOTO_ASSORBITORE_PIANO, Archivi.Elementi.clPannelloSolare.E_TIPO_COLLETTORE.COLLETTORE_TUBI_SOTTOVUOTO_ASSORBITORE_CIRCOLARE
                         out.CostoIntervento.CostoUnitario = 1250 ' pannello liquido piano, con buona selettivita
-                    Case Archivi.Elementi.clPannelloSolare.SOL_TIPO_PANNELLO_AL_TERMICO.A_LIQUIDO_PIANO_SELETTIVO
+                    Case Archivi.Elementi.clPannelloSolare.E_TIPO_COLLETTORE.COLLETTORE_PIANO
                         out.CostoIntervento.CostoUnitario = 1250 ' pannello liquido piano, con buona selettivita
-                    Case Archivi.Elementi.clPannelloSolare.SOL_TIPO_PANNELLO_AL_TERMICO.AD_ARIA
+                    Case Archivi.Elementi.clPannelloSolare.E_TIPO_COLLETTORE.COLLETTORE_AD_ARIA
                         out.CostoIntervento.CostoUnitario = 750 ' pannello aria
                 End Select
 

@@ -876,6 +876,67 @@ Namespace VerificheDiLegge
 		End Function
 
 		''' <summary>
+		''' Natural illuminance of the rooms (criterion 2.3.5.1 / 2.4.7: the share of each room reaching the upper and the
+		''' lower lux limit for half of the daylight hours). It needs the site's daylight illuminance over the year, which
+		''' this build does not hold (neither the climate files nor the archives carry it): the check says so in the log
+		''' and returns Nothing, as when the check is not required, so the other CAM checks go on.
+		''' </summary>
+		Private Function CalcolaVerifica_Lux() As List(Of clVerificaDoppiaPercentuale)
+			LogWriter.Log.WriteMessage("Verifiche CAM: la verifica dell'illuminamento naturale dei locali non è disponibile in questa versione (mancano i dati di illuminamento naturale della località)", TraceEventType.Warning)
+			Return Nothing
+		End Function
+
+		''' <summary>
+		''' One check per unit (Tag the unit's GUID), one element per regularly occupied room of the graphical input (Tag the
+		''' room's GUID): the air changes n of the room (ValorePrima, 1/h: the mechanical flow over the net volume, or the
+		''' minimum air changes NMin with natural ventilation), the supplied flow (Valore, m³/h) and the extracted flow
+		''' (Limite, m³/h), as the "Ricambi d'aria e portate meccaniche" table shows them. The room passes when n reaches
+		''' its minimum NMin. ElementiVerificati is Nothing when the unit has no room from the graphical input.
+		''' </summary>
+		Private Function CalcolaVerifica_RicambiAria() As List(Of clVerificaValorePrima)
+			On Error Resume Next
+			Dim toReturn As New List(Of clVerificaValorePrima)
+			Dim zone = ZoneConLocali()
+
+			For Each ui In Edificio.UnitàImmobiliari
+				Dim verifica As New clVerificaValorePrima
+				verifica.Tag = ui.GUID
+				verifica.VerificaRichiesta = True
+				Dim grafico As Boolean = False
+				For Each z In zone.Get_Zone_DiUI(ui.GUID)
+					For Each loc As Archivi.Edificio.clLocale_11300 In z.collLocali
+						If Not loc.Grafico Then Continue For
+						grafico = True
+						If Not loc.UsoRegolare Then Continue For
+
+						Dim elemento As New clElementoVerificatoValorePrima
+						elemento.Tag = loc.GUID
+						elemento.Nome = z.Descrizione & " - " & loc.Descrizione
+						elemento.Descrizione = elemento.Nome
+						If loc.VentNaturale Then
+							elemento.ValorePrima = loc.NMin
+							elemento.Valore = 0
+							elemento.Limite = 0
+						Else
+							elemento.Valore = loc.Vprimo_su
+							elemento.Limite = loc.Vprimo_ex
+							elemento.ValorePrima = Double.NaN
+							If loc.VolumeNetto > 0 Then elemento.ValorePrima = Math.Round(Math.Max(loc.Vprimo_su, loc.Vprimo_ex) / loc.VolumeNetto, 2)
+						End If
+						elemento.Um = "m³/h"
+						elemento.Verificato = elemento.ValorePrima >= loc.NMin
+						elemento.VerificaOK = Not Double.IsNaN(elemento.ValorePrima)
+						verifica.ElementiVerificati.Add(elemento)
+					Next
+				Next
+				If Not grafico Then verifica.ElementiVerificati = Nothing
+				toReturn.Add(verifica)
+			Next
+
+			Return toReturn
+		End Function
+
+		''' <summary>
 		''' One check per unit (Tag the unit's GUID), one element per zone with mechanical ventilation: the zone's n50
 		''' (air changes at 50 Pa) below the minimum CAM limit (Valore, Limite) and below the stricter one (Valore2,
 		''' Limite2), as the Trento blower-door element does.

@@ -42,6 +42,21 @@ Namespace VerificheDiLegge
     Public Property Piemonte_CoperturaUI As New List(Of clVerifica)
 
     ''' <summary>
+    ''' The deduction checks as the Superbonus report names them (used by clStampaInterventoSuperbonus.7.vb as the
+    ''' index into clIstanzaDetrazioni.StatoVerifiche). Each member is the check registered under
+    ''' BonusFiscali.VERIFICHE_DETRAZIONE whose state decides the report section.
+    ''' </summary>
+    Public Enum TIPO_VERIFICA_DETRAZIONI
+        RiqualificazioneInvolucro = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.Trasmittanza_Strutture) ' trasmittanza media per tipologia di struttura
+        InterventoRiqualificazioneGlobale = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.HprimoT) ' H'T, the check of the global energy renovation
+        InterventoTrasmittanzaTermicaPareti = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni) ' trasmittanza per l'accesso alle detrazioni fiscali
+        ponteTermico = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.Muffa) ' formazione di muffa nei ponti termici
+        GENERATORE = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.Generatore) ' efficienza del generatore
+        interventoRisparmio = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp) ' rendimenti impianti
+        SOSTITUZIONE_GENERATORE = CInt(BonusFiscali.VERIFICHE_DETRAZIONE.Generatore) ' generator replacement: efficienza del generatore
+    End Enum
+
+    ''' <summary>
     ''' Resituisce il nome del file xml che dovrà poi essere cancellato
     ''' </summary>
     ''' <returns></returns>
