@@ -7,7 +7,9 @@ Namespace CENED_2_0
 <System.SerializableAttribute(), _
  System.ComponentModel.DesignerCategoryAttribute("code"), _
  System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://www.cened.it/cenedplus2/datiCalcolo")> _
-Public Class ambienteConfinanteNonRiscaldatoType
+Public MustInherit Class ambienteConfinanteNonRiscaldatoType
+    ' abstract base of ssType and zncType, listed in ambienteConfinanteType's XmlInclude: id, nome and superficieUtile come from there
+    Inherits ambienteConfinanteType
 End Class
 
 <System.SerializableAttribute(), _
