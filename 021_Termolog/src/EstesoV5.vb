@@ -395,7 +395,7 @@ Partial Public Class EstesoV5
                 Dim counter_good = 0
                 For idxmat = 0 To dt.Materiali.Count - 1
                     ' This material type is excluded from the layer count.
-                    If (dt.Materiali(idxmat).Tipo = Archivi.clMateriale.E_TMATERIALE.Materasso_Assorbente_R) Then   'Mat fittizio
+                    If (dt.Materiali(idxmat).Tipo = Archivi.Elementi.Materiale.E_TIPO_MATERIALE.Materasso_Assorbente_R) Then   'Mat fittizio
                         Continue For
                     End If
                     ' A layer counts only if R rounded to 4 decimals is above zero. For example, R

@@ -76,6 +76,34 @@ Public Class GestoreTxtControl
     End Sub
 
 
+    ''' <summary>
+    ''' Splits a project text (one entry a line) into the entries of a two-column table, as the
+    ''' callers write them: "first cell|second cell". A blank line gives "-", which the callers
+    ''' skip; a line with no "|" gets one at its end, so its text goes to the first cell and the
+    ''' second stays empty. An empty text gives no entries.
+    ''' </summary>
+    Public Shared Function StringForTabelle(ByVal testo As String) As String()
+        Dim lista As New List(Of String)
+        If String.IsNullOrEmpty(testo) Then Return lista.ToArray
+
+        For Each riga As String In testo.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(CChar(vbLf))
+            riga = riga.Trim
+            If riga = "" Then
+                lista.Add("-")
+            ElseIf riga.Contains("|") Then
+                lista.Add(riga)
+            Else
+                lista.Add(riga & "|")
+            End If
+        Next
+        ' Blank lines at the end of the text add no rows.
+        While lista.Count > 0 AndAlso lista(lista.Count - 1) = "-"
+            lista.RemoveAt(lista.Count - 1)
+        End While
+        Return lista.ToArray
+    End Function
+
+
     Public Shared Sub CaricaFile_conSEZIONI(ByVal txText As TextControl, ByVal nomeFile As String, ByVal orizzontale As Boolean)
 
         On Error Resume Next

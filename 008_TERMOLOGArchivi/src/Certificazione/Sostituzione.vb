@@ -343,6 +343,12 @@ Public Class Sostituzione
     ''' thermal and photovoltaic in isSolareTermico and isSolareFotovoltaico.
     ''' </summary>
     Public Property SottoTipo() As E_SOTTOTIPO = E_SOTTOTIPO.NonAssegnato
+    ' used by 021 ctrDispersioni.24.vb: its bonus-fiscali list (Select Case on Tipo) shows as child nodes the measures
+    ' that install no product of their own, i.e. Tipo 0 (E_STRUTTURA): the structure replacements that ctrDispersioni.25
+    ' creates and InterventiBonusFiscali edits.
+    Public Enum E_TIPO_PRODOTTO
+        nessuna = 0
+    End Enum
 
     Public ReadOnly Property isSolareTermico() As Boolean
         Get
@@ -369,6 +375,26 @@ Public Class Sostituzione
     Public Property IdPrima() As Long = -1
     Public Property IdDopo() As Long = -1
     Public Property SostituzioneDaDefinire() As Boolean
+
+    ' used by 021 FrmStampaAutomatica.12.vb, which collects the structures a structure measure leaves in place
+    ''' <summary>
+    ''' What a structure measure does to the structure IdPrima, as the data of the measure tell it: IdDopo 0 removes
+    ''' it with no replacement (ctrConfrontaIntervento's "elimina struttura"), any other IdDopo replaces it (a negative
+    ''' one with a precalculated structure). A measure still to be defined, or with no IdDopo chosen (IdDopo left at
+    ''' -1, as frmInserisciStruttura creates it), names no structure after the works and is not relevant.
+    ''' </summary>
+    Public Enum E_AZIONE
+        NON_RILEVANTE
+        SOSTITUZIONE
+        ELIMINAZIONE
+    End Enum
+    Public ReadOnly Property Azione() As E_AZIONE
+        Get
+            If Me.SostituzioneDaDefinire OrElse Me.IdDopo = -1 Then Return E_AZIONE.NON_RILEVANTE
+            If Me.IdDopo = 0 Then Return E_AZIONE.ELIMINAZIONE
+            Return E_AZIONE.SOSTITUZIONE
+        End Get
+    End Property
 
     Public Property DescPrima() As String
     Public Property DescDopo() As String

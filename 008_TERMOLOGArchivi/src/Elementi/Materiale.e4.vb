@@ -20,6 +20,9 @@ Namespace Elementi
             intonacoNONPresente = 204
             ' named by the gbXML importer (016)
             STANDARD = 205
+            ' used by 021 EstesoV5.vb: the fictitious layer its "valid layering" check skips; the same check
+            ' with the same message in ctrApeHtml.5 skips INTERCAPEDINE
+            Materasso_Assorbente_R = 27
         End Enum
 
         ''' <summary>Layers of a glazing: films, panes (drawn with their coating) and gas gaps.</summary>
