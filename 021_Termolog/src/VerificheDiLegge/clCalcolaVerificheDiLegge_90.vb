@@ -1010,6 +1010,43 @@ Public Class clCalcolaVerificheDiLegge_90
 
     End Function
 
+    ''' <summary>
+    ''' The in-situ electricity generation (photovoltaic) against the reference building's: the yearly
+    ''' energy the photovoltaic systems produce per kW of peak power (Q_Phv_el_out in MJ, Pnph = WPicco
+    ''' in kWp). The tag "El" is the one the Emilia-Romagna analysis panel answers with its photovoltaic
+    ''' message (panel characteristics and orientation). Without photovoltaic systems in the project or in
+    ''' the reference the value is NaN and VerificaOK False, so the caller leaves the element out.
+    ''' </summary>
+    Private Function CalcolaVerifica_EnEl(ByVal dettagli As clSalvataggio_DettagliImpianto_2013, ByVal dettagliRIF As clSalvataggio_DettagliImpianto_2013) As clElementoVerificato
+        Dim verifica As New clElementoVerificato
+        verifica.Tag = "El"
+        verifica.Nome = "ηgn,el"
+        verifica.Descrizione = "Impianto fotovoltaico"
+        verifica.Um = "kWh/kWp"
+        verifica.Valore = ProduzioneSpecificaFotovoltaico(dettagli)
+        verifica.Limite = ProduzioneSpecificaFotovoltaico(dettagliRIF)
+        verifica.Verificato = verifica.Valore >= verifica.Limite
+        verifica.VerificaOK = verifica.NotNaN
+        Return verifica
+    End Function
+
+    ''' <summary>
+    ''' Yearly photovoltaic production per kWp of the systems in the plant details, NaN when there are
+    ''' none (or no peak power).
+    ''' </summary>
+    Private Shared Function ProduzioneSpecificaFotovoltaico(ByVal dettagli As clSalvataggio_DettagliImpianto_2013) As Double
+        If dettagli Is Nothing OrElse dettagli.SolariFotovoltaici Is Nothing Then Return Double.NaN
+        Dim prodotta As Double = 0
+        Dim picco As Double = 0
+        For Each fv As cl_SolareFotovoltaico In dettagli.SolariFotovoltaici
+            If fv Is Nothing OrElse fv.out Is Nothing Then Continue For
+            prodotta += fv.out.Q_Phv_el_out_Stagionale / 3.6
+            picco += fv.out.Pnph
+        Next
+        If picco <= 0 Then Return Double.NaN
+        Return prodotta / picco
+    End Function
+
 
 #End Region
 
