@@ -22,6 +22,8 @@ Public Class ElencoStrutturePerVerifica
     ''' project asks to show them.
     ''' </summary>
     Public StoCompilandoRelazioneIsolamento As Boolean = False
+    ' set by Relazione.5 before it prepares the verification for the insulation report; nothing in this build reads it
+    Public StoCalcolandoPerDemolizione As Boolean = False
 
     Public VerificaU_Strutture_Verticali_Opache As List(Of clElementoVerifica_U)
     Public VerificaU_Strutture_Orizzontali_Opache_Pavimento As List(Of clElementoVerifica_U)
@@ -651,6 +653,11 @@ Public Class ElencoStrutturePerVerifica
     ''' call reads. Windows run before the averages, so closure scenarios are applied to cached
     ''' windows before Verifica_UMedia reads them.
     ''' </summary>
+    ' Relazione.5's call passes False; nothing in this build says what True would change, so both run the same steps
+    Public Sub PreparaPerVerifica(ByVal opzione As Boolean)
+        PreparaPerVerifica()
+    End Sub
+
     Public Sub PreparaPerVerifica()
         On Error Resume Next
 

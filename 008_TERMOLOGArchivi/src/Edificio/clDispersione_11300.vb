@@ -207,6 +207,12 @@ Namespace Edificio
             Porta = 3
         End Enum
 
+        ' tipo of an adjacency, which clCASACLIMA_PRO_Controlli leaves out of its check; the dispersions this build
+        ' writes are only 2 (a main element) or 3 (an element deducted from the one before), so none is one
+        Public Enum E_TIPO_DISPERSIONE
+            Adiacenza = 4
+        End Enum
+
         Public Enum E_Tab39_TETTO
             Esposto_al_sole
             Ricoperto_di_acqua
