@@ -141,8 +141,7 @@ Public Class PonteTests
             Assert.Equal(282.0, c.Massa, 3)
         End Using
     End Sub
-    ' frm_Ponte2 waits on frmView and frmTermolog.18 (see Termolog.vbproj), so the window is reached by name
-    <Fact(Skip:="frm_Ponte2 is still out of the build")> Sub Ponte_a_valore_noto_creato_dal_wizard_e_registrato_in_archivio()
+    <Fact> Sub Ponte_a_valore_noto_creato_dal_wizard_e_registrato_in_archivio()
         Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)

@@ -8,8 +8,7 @@ Public Class PrecalcolateTests
         Return CType(f.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(f), T)
     End Function
 
-    ' frm_Precalcolate waits on frmTermolog.18 (see Termolog.vbproj), so the window is reached by name
-    <Fact(Skip:="frm_Precalcolate is still out of the build")> Sub Archivio_registra_rilegge_ed_elimina_una_precalcolata()
+    <Fact> Sub Archivio_registra_rilegge_ed_elimina_una_precalcolata()
         Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)

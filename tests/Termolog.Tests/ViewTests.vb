@@ -47,8 +47,7 @@ Public Class ViewTests
         Next
     End Sub
 
-    ' frmView waits on the windows it opens (see Termolog.vbproj), so the window is reached by name
-    <Fact(Skip:="frmView is still out of the build")> Sub Archivio_elenca_le_pareti_e_i_materiali_di_una_norma()
+    <Fact> Sub Archivio_elenca_le_pareti_e_i_materiali_di_una_norma()
         Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
