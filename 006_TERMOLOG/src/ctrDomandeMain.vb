@@ -276,9 +276,9 @@ Public Class ctrDomandeMain
             Case Domande.Diagnosi_RisparmioCarburante_Dinamico
                 If Not Cache.AbilitatoMotoreDinamico(True) Then
                     If Abilitazione.AbilitatoDiagnosi(False) Then
-                        Return Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.LogImpianto_isolamento, True)
+                        Return Cache.ModuloAbilitato_MessaggioGOPRO(E_MODULI_DALNOTIX.MotoreDinamico, True)
                     Else
-                        Return Cache.BundleAbilitato_MessaggioGOPRO(E_BUNDLE.CondensingDiagnosi, True)
+                        Return Cache.BundleAbilitato_MessaggioGOPRO(E_BUNDLE.DIAGNOSI_DINAMICA, True)
                     End If
 
                 End If
@@ -308,7 +308,7 @@ Public Class ctrDomandeMain
                 End If
 
             Case Domande.Comunita_Sottotetto_Ins, Domande.Comunita_Sottotetto_Sos, Domande.Comunita_Impianto_Fotovoltaico
-                If Cache.BundleAbilitato_MessaggioGOPRO(E_BUNDLE.CondominioAlto, True) Then
+                If Cache.BundleAbilitato_MessaggioGOPRO(E_BUNDLE.COMUNITA_ENERGETICHE, True) Then
                     Return Cache.AbilitatoComunitaEnergetiche(True)
                 End If
 

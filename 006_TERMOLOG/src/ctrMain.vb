@@ -519,7 +519,7 @@ Public Class ctrMain
                         Case Domande.Acustica_SistemaSemplificato,
                              Domande.Acustica_SistemaFieED
 
-                            If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.ACUSTILOG, True) Then
+                            If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Acustica, True) Then
 
                                 AvviaModuloWizard(Strumenti.Moduli.Modulo.FieED)
 
@@ -578,7 +578,7 @@ Public Class ctrMain
 
         Select Case m
 
-            Case Strumenti.Moduli.Modulo.PONTI_TERMICI,
+            Case Strumenti.Moduli.Modulo.PontiFem,
                  Strumenti.Moduli.Modulo.CALCOLO_RAPIDO_DEI_PONTI_TERMICI,
                  Strumenti.Moduli.Modulo.DOCET,
                  Strumenti.Moduli.Modulo.TERMOLOG_old,

@@ -55,6 +55,22 @@ Public Class Abilitazione
         stampa_generica_documento = 101
         ' the thermal-bridge window's abaco methods (GOLD module)
         TERMOLOG_GOLD = 102
+        ' used by 006 ctrDomandeMain.vb
+        Varypiuimposta_e_Cedicredito = 103
+        ' used by 006 ctrDomandeMain.vb
+        FD_Tribrid = 104
+        ' used by 006 ctrDomandeMain.vb
+        Resolare = 105
+        ' used by 006 ctrDomandeMain.vb
+        Termometria_VMC = 106
+        ' used by 006 ctrDomandeMain.vb
+        RiuSkylight = 107
+        ' used by 006 ctrDomandeMain.vb
+        TERMOSCAN_GAS_Verifica_sicurezza = 108
+        ' used by 006 ctrDomandeMain.vb
+        Docsicurezza = 109
+        ' used by 006 ctrDomandeMain.vb
+        Collaudo_VMC = 110
     End Enum
 
     Public Shared Function E_MODULO_ToString(ByVal modulo As Abilitazione.E_MODULI_DALNOTIX) As String
@@ -256,6 +272,10 @@ Public Class Abilitazione
         ANTINCENDIO = 27
         ' named by part 028 (solar)
         SOLAREPRO = 28
+        ' used by 006 ctrDomandeMain.vb
+        ProduzioneEfficiente = 29
+        ' used by 006 ctrMain.vb
+        GP_PROFESSIONISTA = 30
     End Enum
     Public Shared Function E_BUNDLE_ToString(ByVal cosa As Abilitazione.E_BUNDLE) As String
         Dim ris As String = String.Empty

@@ -30,6 +30,44 @@ Public Class Moduli
       GreenRistruttura
       ' named by part 012 (the wizard's open-last-file choice)
       Preventivi = 22
+      ' used by 006 ctrDomandeMain.vb
+      ACS = 23
+      ' used by 006 ctrDomandeMain.vb
+      SOLARE = 24
+      ' used by 006 ctrDomandeMain.vb
+      DISSABBIATORE = 25
+      ' used by 006 ctrMain.vb
+      DOCET = 26
+      ' used by 006 ctrMain.vb
+      Handicap = 27
+      ' used by 006 ctrMain.vb
+      CALCOLO_RAPIDO_DEI_PONTI_TERMICI = 28
+      ' used by 006 ctrMain.vb
+      Termolog21172 = 29
+      ' used by 006 ctrMain.vb
+      TERMOLOG_old = 30
+      ' used by 006 ctrMain.vb
+      Diagnosi_Sanitarie = 31
+      ' used by 006 ctrMain.vb
+      Firme = 32
+      ' used by 006 ctrMain.vb
+      ProfessionalStandard = 33
+      ' used by 006 ctrMain.vb
+      GeomDiagnosi = 34
+      ' used by 006 ctrMain.vb
+      TverificaISO = 35
+      ' used by 006 ctrMain.vb
+      TVCASA = 36
+      ' used by 006 ctrMain.vb
+      TEST_INTERFACCE = 37
+      ' used by 006 ctrMain.vb
+      FieED = 38
+      ' used by 006 ctrMain.vb
+      CONSUMO_PELLET = 39
+      ' used by 006 ctrMain.vb
+      Acustica_2018 = 40
+      ' used by 006 ctrMain.vb
+      Errori = 41
    End Enum
 
    ''' <summary>

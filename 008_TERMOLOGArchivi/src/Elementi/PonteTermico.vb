@@ -2522,6 +2522,10 @@ Public Class PonteTermico
 		<ComponentModel.Description("Abaco Regione Lombardia")> ABACO_CESTEC '1
 		<ComponentModel.Description("Abaco svizzero")> ABACO_SUISSE_ENERGIE '2
 		<ComponentModel.Description("Calcolo agli elementi finiti")> FEM '3
+		' used by 006 ctrMain.vb
+		PontiTermici = 4
+		' used by 006 ctrMain.vb
+		Involucro = 5
 	End Enum
 
 	''' <summary>
