@@ -149,4 +149,26 @@ Public Class StampaCondominioTests
             End Using
         Next
     End Sub
+    ' The main window opens a .CntX project as IO_Salva writes it: the condominium is read back and the window goes to
+    ' the open-project mode.
+    <Fact>
+    Public Sub Apri_LeggeIlCondominioSalvatoEPassaAProgettoAperto()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "condo_" & Guid.NewGuid.ToString("N") & ".CntX")
+        Dim condo As New Condominio With {.Nome = "Via Roma 1"}
+        Using w As New Xml.XmlTextWriter(New IO.StreamWriter(file))
+            w.WriteStartElement("Progetto10200")
+            condo.WriteXml(w)
+            w.WriteEndElement()
+        End Using
+        ' the window reads the archive in the user's folder, where the program's setup puts it
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Using f As New frmMAIN
+            f.IO_Apri(file)
+            Assert.Equal("Via Roma 1", Globale.ilCondo.Nome)
+            Assert.Equal(file, Globale.nomeFileCondo)
+            Assert.Equal(frmMAIN.E_MODO.E_PROGETTO_APERTO, f.Modo)
+        End Using
+    End Sub
 End Class
