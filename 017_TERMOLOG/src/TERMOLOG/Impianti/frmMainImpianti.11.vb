@@ -24,7 +24,7 @@ Partial Public Class frmMainImpianti
 
     Private Sub btnArchivio_Pavimenti_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnArchivi_PAvimenti.Click
         controllaChiaveNelProgramma()
-        Dim frm As New Termolog.frmView(Strumenti.Programma.Nome_db, Nothing, Nothing, Termolog.frmView.ETIPOSTRUTTURA.pavimenti, Me, "")
+        Dim frm As New Termolog.frmView(Strumenti.Programma.Nome_db, Nothing, Nothing, Termolog.frmView.ETIPOSTRUTTURA.OPACA_PAVIMENTO, Me, "")
         frm.ShowDialog()
     End Sub
 

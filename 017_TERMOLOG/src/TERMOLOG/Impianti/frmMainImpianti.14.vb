@@ -331,7 +331,7 @@ Partial Public Class frmMainImpianti
         ' The id selects the action. 0 opens the floor-structure archive, a positive id opens that
         ' structure in the editor, and a negative id opens the editor on a new structure (id 0).
         If e.id = 0 Then
-            Dim frmGestione As New Termolog.frmView(Programma.Nome_db, Nothing, Nothing, Termolog.frmView.ETIPOSTRUTTURA.Pavimento, Me, "")
+            Dim frmGestione As New Termolog.frmView(Programma.Nome_db, Nothing, Nothing, Termolog.frmView.ETIPOSTRUTTURA.OPACA_PAVIMENTO, Me, "")
             frmGestione.ShowDialog()
 
         ElseIf e.id > 0 Then
