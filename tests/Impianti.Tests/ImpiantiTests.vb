@@ -24,4 +24,25 @@ Public Class ImpiantiTests
         Assert.Equal(60.0F, imp.Scenario_TMandata)
         Assert.Equal(10.0F, imp.Scenario_DeltaT)
     End Sub
+
+    ' The plant window saves the project folder into the .ImY file and opens it back; a second save keeps the first
+    ' as ".back".
+    <Fact>
+    Public Sub SalvaEApreIlProgettoDellImpianto()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim cartella = IO.Path.Combine(IO.Path.GetTempPath(), "imp_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(cartella)
+        Dim file = cartella & ".ImY"
+        Using f As New frmMainImpianti
+            GetType(frmMainImpianti).GetProperty("FolderTemp", flags).SetValue(f, cartella)
+            GetType(frmMainImpianti).GetProperty("pNomeImpiantoCorrente", flags).SetValue(f, file)
+            IO.File.WriteAllText(IO.Path.Combine(cartella, "impianto.xml"), "<Impianto/>")
+            Assert.True(f.IO_ComprimiProgettoCorrente())
+            Assert.True(f.IO_ComprimiProgettoCorrente())
+            Assert.True(IO.File.Exists(file & ".back"))
+            IO.Directory.Delete(cartella, True)
+            f.IO_DecomprimiProgettoCorrente()
+            Assert.Equal("<Impianto/>", IO.File.ReadAllText(IO.Path.Combine(cartella, "impianto.xml")))
+        End Using
+    End Sub
 End Class
