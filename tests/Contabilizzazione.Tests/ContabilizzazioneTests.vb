@@ -149,8 +149,8 @@ Public Class StampaCondominioTests
             End Using
         Next
     End Sub
-    ' The main window opens a .CntX project as IO_Salva writes it: the condominium is read back and the window goes to
-    ' the open-project mode.
+    ' The main window makes a new condominium, and opens a .CntX project as IO_Salva writes it: the condominium is read
+    ' back and the window goes to the open-project mode.
     <Fact>
     Public Sub Apri_LeggeIlCondominioSalvatoEPassaAProgettoAperto()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "condo_" & Guid.NewGuid.ToString("N") & ".CntX")
@@ -164,6 +164,14 @@ Public Class StampaCondominioTests
         Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        ' a new condominium, without the wizard, on a window with nothing open
+        Using f As New frmMAIN
+            Globale.ilCondo = condo
+            Assert.True(f.IO_Nuovo(True))
+            Assert.NotSame(condo, Globale.ilCondo)
+            Assert.Equal("", Globale.nomeFileCondo)
+            Assert.Equal(frmMAIN.E_MODO.E_PROGETTO_APERTO, f.Modo)
+        End Using
         Using f As New frmMAIN
             f.IO_Apri(file)
             Assert.Equal("Via Roma 1", Globale.ilCondo.Nome)
