@@ -532,7 +532,8 @@ Public Class frmMain15
         'forzo aggiornamento
         Dim pacchetto As String = ""
         Dim versione As String = ""
-        Dim pathAutoupdate As String = "https://updates.example/autoupdate/epix15/"
+        'i pacchetti stanno sul server autoupdate (ServiceAU, indirizzo dalle impostazioni) in pacchetti/
+        Dim pathAutoupdate As String = New Uri(New Uri(New it.logical.www.ServiceAU().Url), "pacchetti/").ToString
         'modifica test connessione internet con host diverso da google
         Dim connesso As Boolean = True
         Dim DescrizioneErrore As String = ""
@@ -807,7 +808,7 @@ Public Class frmMain15
 
         'strategia download reale interna
         '---------------------------------------------------------------
-        JobAutoupdate.Files.Add("https://updates.example/autoupdate/epix15/TERMOLOG_15_UPDATE.zip", FileZip)
+        JobAutoupdate.Files.Add(New Uri(New Uri(New it.logical.www.ServiceAU().Url), "pacchetti/" & nomeZIP).ToString, FileZip)
         MostraDownload()
         JobAutoupdate.Resume()
         '---------------------------------------------------------------

@@ -512,7 +512,7 @@ Public Class frmMain
 
         Registra()
         ' End stops the process right after the main program is launched.
-        System.Diagnostics.Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.exe"))
+        System.Diagnostics.Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG-EpiX.exe"))
 
         End
     End Sub

@@ -2845,7 +2845,7 @@ Public Class Programma
 
         Dim psi As New ProcessStartInfo
         Dim folder As String = GetTempFolder()
-        psi.FileName = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciFEM.exe")
+        psi.FileName = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "PONTITERMICI.exe")
         If nomefile <> "" Then
             psi.Arguments = """" & nomefile & """"
         Else
@@ -2879,7 +2879,7 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = "demo" Else stato = "ok"
         Dim folder As String = GetTempFolder()
 
-        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Moduli.exe")
+        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Termolog.exe")
 
         folder = """" + folder + """"
         If NomeFile = "" Then
@@ -2937,7 +2937,7 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = "demo" Else stato = "ok"
         Dim folder As String = GetTempFolder()
 
-        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Moduli.exe")
+        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Termolog.exe")
 
         folder = """" + folder + """"
         Dim tipoVerifica As String = "log10"
@@ -2965,7 +2965,7 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = "demo" Else stato = "ok"
         Dim folder As String = GetTempFolder()
 
-        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Moduli.exe")
+        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Termolog.exe")
 
         folder = """" + folder + """"
         Dim tipoVerifica As String = "bonf"
@@ -3056,7 +3056,7 @@ Public Class Programma
         Dim folder As String = GetTempFolder()
 
         folder = """" + folder + """"
-        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Moduli.exe")
+        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Termolog.exe")
 
         If NomeFile = "" Then
             NomeFile = "*.relx"
@@ -3081,7 +3081,7 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = "demo" Else stato = "ok"
         Dim folder As String = GetTempFolder()
 
-        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Moduli.exe")
+        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Termolog.exe")
 
         folder = """" + folder + """"
         If nomefile = "" Then
@@ -3098,7 +3098,7 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = "demo" Else stato = "ok"
         Dim folder As String = GetTempFolder()
 
-        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Moduli.exe")
+        Dim modulo As String = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "Termolog.exe")
 
         folder = """" + folder + """"
         If nomefile = "" Then
@@ -3115,9 +3115,9 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = " demo" Else stato = " ok"
         Dim folder As String = GetTempFolder()
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.impianti.exe"), "*.imy """ & folder & """" & stato, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Impianti.exe"), "*.imy """ & folder & """" & stato, False)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.impianti.exe"), """" & NomeFile & """ """ & folder & """" & stato, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Impianti.exe"), """" & NomeFile & """ """ & folder & """" & stato, False)
         End If
     End Sub
 
@@ -3127,9 +3127,9 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = " demo" Else stato = " ok"
         Dim folder As String = GetTempFolder()
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.contabilizzazione.exe"), "*.cntx """ & folder & """" & stato, wizard)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Contabilizzazione.exe"), "*.cntx """ & folder & """" & stato, wizard)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.contabilizzazione.exe"), """" & NomeFile & """ """ & folder & """" & stato, wizard)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Contabilizzazione.exe"), """" & NomeFile & """ """ & folder & """" & stato, wizard)
         End If
     End Sub
 
@@ -3139,9 +3139,9 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = " demo" Else stato = " ok"
         Dim folder As String = GetTempFolder()
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.green.exe"), "*.sntx """ & folder & """" & stato, wizard)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "SOSTENIBILITA.exe"), "*.sntx """ & folder & """" & stato, wizard)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.green.exe"), """" & NomeFile & """ """ & folder & """" & stato, wizard)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "SOSTENIBILITA.exe"), """" & NomeFile & """ """ & folder & """" & stato, wizard)
         End If
     End Sub
 
@@ -3152,23 +3152,23 @@ Public Class Programma
         If ProvaScaduta() Or ProvaEDemo() Then stato = " demo" Else stato = " ok"
         Dim folder As String = GetTempFolder()
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.pdc.exe"), "*.pdcx """ & folder & """" & stato, wizard)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "PDC.exe"), "*.pdcx """ & folder & """" & stato, wizard)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.pdc.exe"), """" & NomeFile & """ """ & folder & """" & stato, wizard)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "PDC.exe"), """" & NomeFile & """ """ & folder & """" & stato, wizard)
         End If
     End Sub
 
     Public Shared Sub Termolog_AvviaAntincendio(Optional ByVal NomeFile As String = "")
         On Error Resume Next
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Antincendio.exe"), String.Empty, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Antincendio.exe"), String.Empty, False)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Antincendio.exe"), """" & NomeFile & """", False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Antincendio.exe"), """" & NomeFile & """", False)
         End If
     End Sub
     Public Shared Sub Termolog_AvviaAntincendio(ByVal attivita As UInt16, ByVal categoria As UInt16)
         On Error Resume Next
-        AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.Antincendio.exe"), attivita & " " & categoria, False)
+        AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Antincendio.exe"), attivita & " " & categoria, False)
     End Sub
 
     Public Shared Sub Termolog_AvviaSolareFotovoltaico(Optional ByVal NomeFile As String = "")
@@ -3178,9 +3178,9 @@ Public Class Programma
         Dim folder As String = GetTempFolder()
 
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.solare.exe"), "*.slry """ & folder & """" & stato, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Solare.exe"), "*.slry """ & folder & """" & stato, False)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.solare.exe"), """" & NomeFile & """ """ & folder & """" & stato, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Solare.exe"), """" & NomeFile & """ """ & folder & """" & stato, False)
         End If
     End Sub
     Public Shared Sub Termolog_AvviaSolareTermico(Optional ByVal NomeFile As String = "")
@@ -3190,9 +3190,9 @@ Public Class Programma
         Dim folder As String = GetTempFolder()
 
         If NomeFile = "" Then
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.solare.exe"), "*.slrx """ & folder & """" & stato, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Solare.exe"), "*.slrx """ & folder & """" & stato, False)
         Else
-            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "termolog.solare.exe"), """" & NomeFile & """ """ & folder & """" & stato, False)
+            AvviaModulo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.Solare.exe"), """" & NomeFile & """ """ & folder & """" & stato, False)
         End If
     End Sub
 
@@ -3226,7 +3226,7 @@ Public Class Programma
     Public Shared Sub Termolog_AvviaLogicalTool(ByVal tipo As Integer)
         On Error Resume Next
         Dim termobin As New Process
-        termobin.StartInfo.FileName = System.IO.Path.Combine(Folder_Eseguibile(), "TERMOLOG.EsempioTool.exe")
+        termobin.StartInfo.FileName = System.IO.Path.Combine(Folder_Eseguibile(), "LogicalTool.exe")
         termobin.StartInfo.Arguments = CStr(tipo)
         termobin.Start()
     End Sub

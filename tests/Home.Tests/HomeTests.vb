@@ -1,0 +1,184 @@
+Imports System.IO
+Imports System.Reflection
+Imports TERMOLOG.Strumenti
+Imports Xunit
+
+' The home window 006 (frmMain15), built as its My.Application builds it once the activation check has passed (that
+' check stays: without activation data the start ends before this window), and driven through its tiles and side buttons.
+' A started module is seen as the child process the job runs (mono <folder>/<exe> <arguments>) and stopped at once; a
+' modal window the job opens is noted and closed.
+Public Class HomeTests
+
+    <Theory>
+    <InlineData(Moduli.Modulo.Progettista, "Termolog.exe", "*.relx")>
+    <InlineData(Moduli.Modulo.Certificatore, "Termolog.exe", "*.cerx")>
+    <InlineData(Moduli.Modulo.PontiFem, "PONTITERMICI.exe", "*.pntx")>
+    <InlineData(Moduli.Modulo.Impianti, "TERMOLOG.Impianti.exe", "*.imy")>
+    <InlineData(Moduli.Modulo.Contabilizzazione, "TERMOLOG.Contabilizzazione.exe", "*.cntx")>
+    <InlineData(Moduli.Modulo.PdcSmart, "PDC.exe", "*.pdcx")>
+    <InlineData(Moduli.Modulo.Green, "SOSTENIBILITA.exe", "*.sntx")>
+    <InlineData(Moduli.Modulo.SolareFoto, "TERMOLOG.Solare.exe", "*.slry")>
+    <InlineData(Moduli.Modulo.Camini, "TERMOLOG.CanneFumarie.exe", "*.CafX")>
+    <InlineData(Moduli.Modulo.Gas, "TERMOLOG.RetiGAS.exe", "*.gasx")>
+    <InlineData(Moduli.Modulo.Inail, "TERMOLOG.INAIL.exe", "*.relx")>
+    Public Sub ModuleTile_StartsItsProgramOnANewProject_AndTheHomeStepsAside(modulo As Moduli.Modulo, exe As String, nuovo As String)
+        Using home = NuovaHome()
+            Dim argomenti = Avviato(exe, Sub() Invoca(Prop(home, "ctrMain"), "AvviaModuloWizard", modulo))
+            Assert.NotNull(argomenti)
+            Assert.Equal(nuovo, argomenti(0))
+            Assert.Equal(FormWindowState.Minimized, home.WindowState)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecentFile_OpensInTheMainProgram()
+        Dim progetto = NuovoFile("Villetta.RelX")
+        Using home = NuovaHome()
+            Dim argomenti = Avviato("Termolog.exe", Sub() Invoca(Prop(home, "ctrMain"), "CtrFile_ApriFile", progetto))
+            Assert.Equal(progetto, argomenti(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CommandLineFile_OpensInItsModule_AndHeadsTheRecentFiles()
+        Dim progetto = NuovoFile("Camino.CafX")
+        Using home = NuovaHome()
+            Dim argomenti = Avviato("TERMOLOG.CanneFumarie.exe", Sub() home.IO_ApriFileDaNome(progetto, True))
+            Assert.Equal(progetto, argomenti(0))
+        End Using
+        Dim recenti As New Archivi.ArchivioFileRecenti
+        recenti.CaricaArchivioUtente()
+        Assert.Equal(progetto, recenti(0).FilePath)
+    End Sub
+
+    <Fact>
+    Public Sub OptionsButton_OpensTheGeneralSettings()
+        Using home = NuovaHome()
+            Dim viste = Finestre(Sub() Clicca(VoceAiuto(home, "btnHelpOpzioni")))
+            Assert.Equal("frmImpostazioniGenerali", Assert.Single(viste).GetType().Name)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceButton_WithoutActivation_SaysTheProgramIsNotInstalled_AndTheHomeStays()
+        Using home = NuovaHome()
+            Dim pulsanti = Prop(home, "CtrPulsanti")
+            Dim viste = Finestre(Sub() Clicca(Prop(pulsanti, "btnLicenza")))
+            Dim messaggio = Assert.Single(viste)
+            Assert.Contains("MessageBox", messaggio.GetType().Name)
+            Assert.False(home.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UpdatePackageButton_StartsTheDownloaderOnTheUpdateServer()
+        ' ping.txt is the user's choice not to test the web through an outside host (there is none here)
+        Dim ping = Path.Combine(Programma.Folder_INI(), "ping.txt")
+        File.WriteAllText(ping, "1")
+        Try
+            Using home = NuovaHome()
+                Dim argomenti = Avviato("TERMOLOG.DownloaderH.exe", Sub() Clicca(VoceAiuto(home, "btnHelpPacchetto")))
+                Application.DoEvents() ' the job ends the program (Application.Exit): its quit message goes here
+                Assert.Equal({"http://127.0.0.1:8733/wsautoupdate/pacchetti/TERMOLOG_15_UPDATE.zip",
+                              Path.Combine(Programma.Folder_MyRalvaLin(), "TERMOLOG_15_UPDATE.zip"), "ZIP"}, argomenti)
+            End Using
+        Finally
+            File.Delete(ping)
+        End Try
+    End Sub
+
+#Region "helpers"
+    Private Shared Function NuovaHome() As TERMOLOG.frmMain15
+        Dim home As New TERMOLOG.frmMain15()
+        Invoca(home, "Init_Start") ' what its OnLoad does: the start page with the tiles
+        Return home
+    End Function
+
+    Private Shared Function NuovoFile(nome As String) As String
+        Dim cartella = Path.Combine(Path.GetTempPath(), "home_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(cartella)
+        Dim f = Path.Combine(cartella, nome)
+        File.WriteAllText(f, "progetto")
+        Return f
+    End Function
+
+    Private Shared Function VoceAiuto(home As TERMOLOG.frmMain15, nome As String) As Control
+        Dim pulsanti = Prop(home, "CtrPulsanti")
+        Invoca(pulsanti, "Init_Aiuto") ' the options menu, as the side button builds it
+        Return DirectCast(Campo(pulsanti, "PanelAiuto"), Panel).Controls(nome)
+    End Function
+
+    Private Shared Sub Clicca(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Invoca(o As Object, nome As String, ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
+    End Function
+
+    Private Shared Function Prop(o As Object, nome As String) As Object
+        Return o.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
+    End Function
+
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Return o.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
+    End Function
+
+    ' the command lines of the running processes
+    Private Shared Function Processi() As Dictionary(Of Integer, String())
+        Dim d As New Dictionary(Of Integer, String())
+        For Each p In Directory.GetDirectories("/proc")
+            Dim id As Integer
+            If Integer.TryParse(Path.GetFileName(p), id) Then
+                Try
+                    d(id) = File.ReadAllText(Path.Combine(p, "cmdline")).TrimEnd(ChrW(0)).Split(ChrW(0))
+                Catch
+                End Try
+            End If
+        Next
+        Return d
+    End Function
+
+    ' runs the job; gives the arguments of the program <exe> of the home's folder that it started (then stops it), or Nothing
+    Private Shared Function Avviato(exe As String, lavoro As Action) As String()
+        Dim percorso = Path.Combine(Programma.Folder_Eseguibile(), exe)
+        Dim prima = Processi().Keys
+        lavoro()
+        Dim fine = Now.AddSeconds(10)
+        Do
+            For Each p In Processi()
+                Dim i = Array.IndexOf(p.Value, percorso)
+                If i >= 0 AndAlso Not prima.Contains(p.Key) Then
+                    Try
+                        Process.GetProcessById(p.Key).Kill()
+                    Catch
+                    End Try
+                    Return p.Value.Skip(i + 1).ToArray()
+                End If
+            Next
+            Threading.Thread.Sleep(50)
+        Loop While Now < fine
+        Return Nothing
+    End Function
+
+    ' runs the job; the windows it opened (modal ones included) are noted and closed
+    Private Shared Function Finestre(lavoro As Action) As List(Of Form)
+        Dim prima = Application.OpenForms.Cast(Of Form).ToList()
+        Dim viste As New List(Of Form)
+        Using t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                       If Not prima.Contains(f) AndAlso f.Visible AndAlso Not viste.Contains(f) Then
+                                           viste.Add(f)
+                                           f.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            lavoro()
+        End Using
+        Return viste
+    End Function
+#End Region
+
+End Class
