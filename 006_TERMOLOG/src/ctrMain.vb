@@ -422,6 +422,19 @@ Public Class ctrMain
 
                             AvviaModuloWizard(Strumenti.Moduli.Modulo.Handicap)
 
+                        ' the questions of the start page's tile (029's clDomande): FEM, the two abacuses
+                        Case Domande.Ponti_01
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.PontiFem)
+
+                        Case Domande.Ponti_02
+
+                            RaiseEvent AvviaPonti(Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC)
+
+                        Case Domande.Ponti_03
+
+                            RaiseEvent AvviaPonti(Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_SUISSE_ENERGIE)
+
                     End Select
 
                 Case TipoIntervento.Termolog
@@ -566,6 +579,85 @@ Public Class ctrMain
                     End If
                     ' The video dialog is optional. CiC starts whether or not it was shown.
                     Termolog_AvviaCiC()
+
+                ' the other tiles of the start page (029's wizard) open the module each is licensed by
+                ' (clIntervento.InterventoAbilitato), or the one their question names
+                Case TipoIntervento.Legge10
+
+                    AvviaModuloWizard(Strumenti.Moduli.Modulo.Progettista)
+
+                Case TipoIntervento.Enea
+
+                    Select Case (clWizardone.DatiWizard.Domanda)
+
+                        Case Domande.Enea_02, Domande.Enea_03
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.BonusFiscali)
+
+                        Case Domande.Enea_04
+
+                            RaiseEvent AvviaCompensi()
+
+                        Case Domande.Enea_05
+
+                            RaiseEvent AvviaToolCamino()
+
+                        Case Else
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.SuperBonus)
+
+                    End Select
+
+                Case TipoIntervento.Diagnosi
+
+                    AvviaModuloWizard(Strumenti.Moduli.Modulo.Diagnosi)
+
+                Case TipoIntervento.PDC
+
+                    AvviaModuloWizard(Strumenti.Moduli.Modulo.PdcSmart)
+
+                Case TipoIntervento.ComunitàEnergetiche
+
+                    AvviaModuloWizard(Strumenti.Moduli.Modulo.SolareFoto)
+
+                Case TipoIntervento.Impianti
+
+                    Select Case (clWizardone.DatiWizard.Domanda)
+
+                        Case Domande.Impianti_02
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.PdcSmart)
+
+                        Case Domande.Impianti_06
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.Inail)
+
+                        Case Domande.Impianti_08, Domande.Impianti_10
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.Contabilizzazione)
+
+                        Case Else
+
+                            AvviaModuloWizard(Strumenti.Moduli.Modulo.Impianti)
+
+                    End Select
+
+                Case TipoIntervento.Green
+
+                    If clWizardone.DatiWizard.Domanda = Domande.Green_02 Then
+
+                        AvviaModuloWizard(Strumenti.Moduli.Modulo.GreenRistruttura)
+
+                    Else
+
+                        AvviaModuloWizard(Strumenti.Moduli.Modulo.Green)
+
+                    End If
+
+                Case TipoIntervento.Antincendio
+
+                    AvviaModuloWizard(Strumenti.Moduli.Modulo.Antincendio)
+
             End Select
 
         End If

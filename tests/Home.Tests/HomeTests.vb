@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 Imports TERMOLOG.Strumenti
+Imports TERMOLOG.Strumenti.Wizard
 Imports Xunit
 
 ' The home window 006 (frmMain15), built as its My.Application builds it once the activation check has passed (that
@@ -10,23 +11,46 @@ Imports Xunit
 Public Class HomeTests
 
     <Theory>
-    <InlineData(Moduli.Modulo.Progettista, "Termolog.exe", "*.relx")>
-    <InlineData(Moduli.Modulo.Certificatore, "Termolog.exe", "*.cerx")>
-    <InlineData(Moduli.Modulo.PontiFem, "PONTITERMICI.exe", "*.pntx")>
-    <InlineData(Moduli.Modulo.Impianti, "TERMOLOG.Impianti.exe", "*.imy")>
-    <InlineData(Moduli.Modulo.Contabilizzazione, "TERMOLOG.Contabilizzazione.exe", "*.cntx")>
-    <InlineData(Moduli.Modulo.PdcSmart, "PDC.exe", "*.pdcx")>
-    <InlineData(Moduli.Modulo.Green, "SOSTENIBILITA.exe", "*.sntx")>
-    <InlineData(Moduli.Modulo.SolareFoto, "TERMOLOG.Solare.exe", "*.slry")>
-    <InlineData(Moduli.Modulo.Camini, "TERMOLOG.CanneFumarie.exe", "*.CafX")>
-    <InlineData(Moduli.Modulo.Gas, "TERMOLOG.RetiGAS.exe", "*.gasx")>
-    <InlineData(Moduli.Modulo.Inail, "TERMOLOG.INAIL.exe", "*.relx")>
-    Public Sub ModuleTile_StartsItsProgramOnANewProject_AndTheHomeStepsAside(modulo As Moduli.Modulo, exe As String, nuovo As String)
+    <InlineData(TipoIntervento.Legge10, Domande.Legge10_01, "Termolog.exe", "*.relx")>
+    <InlineData(TipoIntervento.Enea, Domande.Enea_02, "Termolog.exe", "*.bonx")>
+    <InlineData(TipoIntervento.Diagnosi, Domande.Diagnosi_01, "Termolog.exe", "*.relx")>
+    <InlineData(TipoIntervento.PDC, Domande.PDC_01, "PDC.exe", "*.pdcx")>
+    <InlineData(TipoIntervento.ComunitàEnergetiche, Domande.Comunita_01, "TERMOLOG.Solare.exe", "*.slry")>
+    <InlineData(TipoIntervento.Impianti, Domande.Impianti_01, "TERMOLOG.Impianti.exe", "*.imy")>
+    <InlineData(TipoIntervento.Impianti, Domande.Impianti_06, "TERMOLOG.INAIL.exe", "*.relx")>
+    <InlineData(TipoIntervento.Impianti, Domande.Impianti_10, "TERMOLOG.Contabilizzazione.exe", "*.cntx")>
+    <InlineData(TipoIntervento.Ponti, Domande.Ponti_01, "PONTITERMICI.exe", "*.pntx")>
+    <InlineData(TipoIntervento.Green, Domande.Green_01, "SOSTENIBILITA.exe", "*.sntx")>
+    <InlineData(TipoIntervento.Antincendio, Domande.APE_01, "TERMOLOG.Antincendio.exe", Nothing)>
+    Public Sub Tile_ItsAnswerStartsTheModuleOnANewProject_AndTheHomeStepsAside(tile As TipoIntervento, risposta As Domande, exe As String, nuovo As String)
         Using home = NuovaHome()
-            Dim argomenti = Avviato(exe, Sub() Invoca(Prop(home, "ctrMain"), "AvviaModuloWizard", modulo))
+            Dim pagina = Prop(home, "ctrMain")
+            ' behind the tile's licence check (InterventoSelezionato): the job chosen, its questions shown
+            clWizardone.DatiWizard.Intervento = tile
+            Dim domande = DirectCast(Prop(pagina, "CtrDomande"), TERMOLOG.ctrDomandeMain)
+            domande.New_Load(tile)
+            Dim argomenti = Avviato(exe, Sub()
+                                             If clIntervento.InterventoHaDomande(tile) Then
+                                                 Clicca(Campo(Of Dictionary(Of Domande, Button))(domande, "DictDomande")(risposta))
+                                             Else
+                                                 Invoca(pagina, "FinitoWizard")
+                                             End If
+                                         End Sub)
             Assert.NotNull(argomenti)
-            Assert.Equal(nuovo, argomenti(0))
+            If nuovo IsNot Nothing Then Assert.Equal(nuovo, argomenti(0))
             Assert.Equal(FormWindowState.Minimized, home.WindowState)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThermalBridgeModule_WithoutTheFemLicence_OpensTheBridgeWindowOnTheAbacus()
+        Using home = NuovaHome()
+            Dim pulsanti = Prop(home, "CtrPulsanti")
+            Invoca(pulsanti, "Init_Moduli") ' the menu of the side button "new", as its click builds it
+            Dim voce = Campo(Of Panel)(pulsanti, "PanelModuli").Controls.Cast(Of Control).
+                First(Function(c) Equals(c.Tag, Moduli.Modulo.PontiFem))
+            Dim ponte = Finestre(Sub() Clicca(voce)).Single(Function(f) f.GetType().Name = "frm_Ponte2")
+            Assert.Equal(TERMOLOG.Archivi.Elementi.PonteTermico.TIPO_CALCOLO.ABACO_CESTEC, ponte.GetType().GetField("Modulo").GetValue(ponte))
         End Using
     End Sub
 
@@ -105,7 +129,7 @@ Public Class HomeTests
     Private Shared Function VoceAiuto(home As TERMOLOG.frmMain15, nome As String) As Control
         Dim pulsanti = Prop(home, "CtrPulsanti")
         Invoca(pulsanti, "Init_Aiuto") ' the options menu, as the side button builds it
-        Return DirectCast(Campo(pulsanti, "PanelAiuto"), Panel).Controls(nome)
+        Return Campo(Of Panel)(pulsanti, "PanelAiuto").Controls(nome)
     End Function
 
     Private Shared Sub Clicca(c As Control)
@@ -120,7 +144,7 @@ Public Class HomeTests
         Return o.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o)
     End Function
 
-    Private Shared Function Campo(o As Object, nome As String) As Object
+    Private Shared Function Campo(Of T)(o As Object, nome As String) As T
         Return o.GetType().GetField(nome, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
     End Function
 
