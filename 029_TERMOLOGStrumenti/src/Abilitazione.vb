@@ -1711,7 +1711,7 @@ Errore:
     End Sub
     Public Shared Sub AvviaLicenza(ByVal conMessaggio As Boolean, ByVal conParametri As Boolean)
         On Error Resume Next
-        Dim strFileName As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "licenza.exe")
+        Dim strFileName As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "INSTALLAZIONE.exe")
         If IO.File.Exists(strFileName) Then
             Dim myProcess As Process
             If conParametri Then
