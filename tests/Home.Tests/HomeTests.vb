@@ -88,8 +88,8 @@ Public Class HomeTests
         Using home = NuovaHome()
             Dim pulsanti = Prop(home, "CtrPulsanti")
             Dim viste = Finestre(Sub() Clicca(Prop(pulsanti, "btnLicenza")))
-            Dim messaggio = Assert.Single(viste)
-            Assert.Contains("MessageBox", messaggio.GetType().Name)
+            Dim messaggio = Assert.Single(viste) ' Mono's message box keeps its text in msgbox_text
+            Assert.StartsWith("Programma non installato", Campo(Of String)(messaggio, "msgbox_text"))
             Assert.False(home.IsDisposed)
         End Using
     End Sub
