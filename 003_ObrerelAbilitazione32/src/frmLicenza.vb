@@ -409,7 +409,7 @@ Public Class frmLicenza
     ''' </summary>
     Private Sub Button1_Click( sender As Object,  e As EventArgs) Handles Button1.Click
         On Error Resume Next
-        Dim fileInstallazione As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "installazione.exe")
+        Dim fileInstallazione As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "INSTALLAZIONE.exe")
         If IO.File.Exists(fileInstallazione) Then
             Dim proc As Process = Process.Start(fileInstallazione)
             proc.WaitForExit()

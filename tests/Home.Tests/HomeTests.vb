@@ -84,6 +84,13 @@ Public Class HomeTests
     End Sub
 
     <Fact>
+    Public Sub RestoreMenuItem_StartsTheFirstRunWizard()
+        Using home = NuovaHome()
+            Assert.NotNull(Avviato("termolog.onboarding.exe", Sub() Clicca(VoceAiuto(home, "btnHelpOnBoarding"))))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LicenceButton_WithoutActivation_SaysTheProgramIsNotInstalled_AndTheHomeStays()
         Using home = NuovaHome()
             Dim pulsanti = Prop(home, "CtrPulsanti")
