@@ -405,7 +405,7 @@ Partial Public Class frmMain
                 ' external program as single arguments.
                 nf = String.Concat(ControlChars.Quote, nf, ControlChars.Quote)
                 fpath = String.Concat(ControlChars.Quote, GetTempFolder, ControlChars.Quote)
-                System.Diagnostics.Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.green.exe"), nf & " " & fpath)
+                System.Diagnostics.Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "SOSTENIBILITA.exe"), nf & " " & fpath)
             End If
         End If
     End Sub

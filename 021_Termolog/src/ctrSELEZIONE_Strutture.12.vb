@@ -123,7 +123,7 @@ Partial Class ctrSELEZIONE_Strutture
                 If PonteTermico.isFromFEM(Id, pFileDB, lNomefilePonteCompleto, lGUIDponte, Nothing) = True Then
                     Dim lStartInfo As New ProcessStartInfo
 
-                    lStartInfo.FileName = Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciFEM.exe")
+                    lStartInfo.FileName = Path.Combine(My.Application.Info.DirectoryPath, "PONTITERMICI.exe")
 
                     ' In the archive only the file name is kept and it is looked up in the
                     ' projects folder; a project bridge keeps its full stored path.

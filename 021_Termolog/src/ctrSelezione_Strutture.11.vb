@@ -275,7 +275,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     ' a file pattern. For the project it receives a new bridge file and the
                     ' temporary folder, each quoted because paths can contain spaces, plus the
                     ' project database and the "esterno" flag.
-                    info.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciFEM.exe")
+                    info.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "PONTITERMICI.exe")
                     If Archivio Then
                         info.Arguments = "*.pntx"
                     Else

@@ -110,7 +110,7 @@ Partial Public Class frmView
                     ' Stops before launching anything if the FEM bridge module is not enabled.
                     If AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.PontiFEM, True) = False Then Exit Sub
                     Dim PS As New ProcessStartInfo
-                    PS.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciFEM.exe")
+                    PS.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "PONTITERMICI.exe")
                     ' With the main archive database the tool gets only the "*.pntx" pattern.
                     ' Otherwise it gets a new file path, the temp folder and "nomedb=", all taken
                     ' from ClGlobal rather than from this form's fields.
@@ -336,7 +336,7 @@ Partial Public Class frmView
                         End If
                     ElseIf valori(1) = 3 Then
                         Dim PS As New ProcessStartInfo
-                        PS.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciFEM.exe")
+                        PS.FileName = IO.Path.Combine(My.Application.Info.DirectoryPath, "PONTITERMICI.exe")
                         ' Here the arguments come from the Tag file, this form's folderTemp and
                         ' nomeDB, not from ClGlobal as in Nuova.
                         PS.Arguments = """" & valori(5) & """"
