@@ -453,7 +453,7 @@ Partial Public Class frmTermolog
 
 #Region "-----Controlli delle Zone: Edificio, Zone..."
 
-    Private Sub CtrHOME_Zone1_Aggiorna()
+    Private Sub CtrHOME_Zone1_Aggiorna() Handles CtrHOME_Zone1.Aggiorna
         On Error Resume Next
 
         clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)

@@ -69,6 +69,13 @@ Namespace DevComponents.DotNetBar.Controls
 
         Protected Overrides Sub OnCheckedChanged(e As EventArgs)
             ShowState()
+            ' In the radio-button style, checking one box unchecks the other radio boxes of the same container.
+            If Checked AndAlso CheckBoxStyle = eCheckBoxStyle.RadioButton AndAlso Parent IsNot Nothing Then
+                For Each c As System.Windows.Forms.Control In Parent.Controls
+                    Dim altro = TryCast(c, CheckBoxX)
+                    If altro IsNot Nothing AndAlso altro IsNot Me AndAlso altro.CheckBoxStyle = eCheckBoxStyle.RadioButton Then altro.Checked = False
+                Next
+            End If
             MyBase.OnCheckedChanged(e)
         End Sub
 

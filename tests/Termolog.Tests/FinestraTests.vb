@@ -1,0 +1,107 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
+Imports Xunit
+
+Public Class FinestraTests
+
+    Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Esegui(o As Object, nome As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(nome, Tutti).Invoke(o, args)
+    End Function
+
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Dim p = o.GetType().GetProperty(nome, Tutti)
+        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nome, Tutti).GetValue(o))
+    End Function
+
+    ' Numbers typed into the editor's boxes (RensaTra's highlighted text boxes).
+    Private Shared Sub Digita(editor As Object, ParamArray valori As (String, Double)())
+        For Each v In valori
+            Campo(editor, v.Item1).TextBox.Value = v.Item2
+        Next
+    End Sub
+
+    ' The zone panel's Registra as ctrHOME_Zone runs it for the visible zone/room editor (the form is not shown, so the
+    ' editor does not count as visible): the editor saves, the panel locks, and the window hears Aggiorna.
+    Private Shared Sub Registra(f As Termolog.frmTermolog)
+        Dim pannello = Campo(f, "CtrHOME_Zone1")
+        Assert.True(CBool(Campo(pannello, "CtrLeZone1").ctrZona_Locale_Registra(False)))
+        Campo(pannello, "CtrLeZone1").VaiInLock()
+        CType(pannello.GetType().GetField("AggiornaEvent", Tutti).GetValue(pannello), [Delegate]).DynamicInvoke()
+    End Sub
+
+    ' Started as "Termolog.exe *.relx": the temp folder the start picks, a new report from the shipped empty one; then
+    ' through the window a heated zone (Zone tab's "new zone"), a room in it ("new room"), a precalculated wall of the
+    ' report (the Structures tab's wall, saved by its window behind the demo check) and the wall put in the room from
+    ' the envelope table (the insert-structure dialog's OK, then the row the table adds and its save).
+    Private Shared Function NuovoProgettoConParete(ByRef idParete As Integer) As Termolog.frmTermolog
+        Dim vuota = Programma.Nome_dbRelazioneVuota
+        Directory.CreateDirectory(Path.GetDirectoryName(vuota))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
+        Dim f As New Termolog.frmTermolog
+        Dim t = Programma.GetTempFolder
+        GetType(Termolog.frmTermolog).GetField("FolderTemp", Tutti).SetValue(f, t)
+        Dim tabella = Campo(f, "CtrDispersioni1")
+        Campo(tabella, "Ig1").pFolderTemp = t
+        Assert.True(CBool(Esegui(f, "IO_Nuova_Relazione", True, True)))
+
+        Esegui(f, "btnZone_Nuova_Click", Nothing, EventArgs.Empty)
+        Dim editor = Campo(Campo(Campo(f, "CtrHOME_Zone1"), "CtrLeZone1"), "CtrZONA1")
+        Campo(editor, "txtDescrizione_Zona").Text = "Alloggio"
+        Campo(editor, "cmbClassificazione").SelectedIndex = 0
+        Digita(editor, ("txtSupLorda_Zona", 100), ("txtHMediaLorda_Zona", 3), ("txtVLordo_Zona", 300), ("txtSupUtile_Zona", 80), ("txtHMediaNetta_Zona", 2.7), ("txtVNetto_Zona", 216))
+        Registra(f)
+
+        Esegui(f, "btnLocale_Nuovo_Click", Nothing, EventArgs.Empty)
+        Campo(editor, "txtDescrizione_Locale").Text = "Soggiorno"
+        Digita(editor, ("txtSupUtile_Locale", 80), ("txtHMediaNetta_Locale", 2.7), ("txtVNetto_Locale", 216))
+        Registra(f)
+
+        Dim finestra = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.frm_Precalcolate")
+        Using p = CType(Activator.CreateInstance(finestra, New Object() {0L, False, f, False, tabella, Termolog.frmTermolog.E_QUALE_STRUTTURA.E_PARETE, -1, ""}), Form)
+            p.Show()
+            Campo(p, "txtNome").Text = "Muratura"
+            Digita(p, ("txtSpessore", 300), ("txtValore", 0.5))
+            Assert.True(CBool(Esegui(p, "Struttura_Registra")))
+            idParete = CInt(Campo(p, "IDStruttura"))
+        End Using
+        clDati.AggiornaStrutture(t, ClGlobal.prog, Nothing)
+
+        Dim zona = ClGlobal.prog.IstanzaProprieta.gb_Zone(1)
+        Dim parete = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, idParete, False)
+        Using d As New Termolog.frmInserisciStruttura(ClGlobal.prog, parete, "", 0, zona.id, zona.idLocale(1), t, "")
+            d.FormMain = f
+            d.LoIG = Campo(tabella, "Ig1")
+            d.Show()
+            Digita(d, ("txtAreaSingola", 20))
+            d.ValidateChildren()
+            Campo(d, "OK_Button").PerformClick()
+            Assert.Equal(DialogResult.OK, d.DialogResult)
+            Esegui(tabella, "TabellaDispersioni_AggiungiModificaRiga", d, 0, True)
+        End Using
+        tabella.TabellaDispersioni_Salva(False)
+        Return f
+    End Function
+
+    <Fact> Sub Nuovo_progetto_con_zona_locale_e_parete_disperdente()
+        Dim idParete As Integer
+        NuovoProgettoConParete(idParete)
+
+        Dim zone = ClGlobal.prog.IstanzaProprieta
+        Assert.Equal(1, zone.gb_numZone)
+        Assert.Equal({"Alloggio", "Soggiorno"}, {zone.gb_Zone(1).Nome, zone.gb_Zone(1).Locali_Nomi(1)})
+        Dim letta As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
+        letta.readFromDB(Nothing, zone.gb_Zone(1).id, True, True)
+        Assert.Equal(80.0, CDbl(letta.SupUtile))
+        Dim disp = letta.collLocali.Single().collDispersioni.Single()
+        Assert.Equal(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, disp.tipoStrutt)
+        Assert.Equal(idParete, disp.IDStruttura)
+        Assert.Equal(20.0, CDbl(disp.AreaNetta), 3)
+        Assert.Equal(0.5, CDbl(disp.U), 3)
+    End Sub
+
+End Class
