@@ -104,4 +104,26 @@ Public Class FinestraTests
         Assert.Equal(0.5, CDbl(disp.U), 3)
     End Sub
 
+    ' The UNI/TS 11300 calculation the calculation tab's button runs behind its demo check (Calcolo_2014_Legge90: reference
+    ' and actual building passes), on the project above. The archive ships no municipality climate data and the new
+    ' project's zone has no heating plant of its own, so no energy figure comes out: the passes write the unit's outputs
+    ' and the calculation's problem list says what is missing.
+    <Fact> Sub Calcolo_11300_del_progetto_elenca_cio_che_manca()
+        Dim f = NuovoProgettoConParete(0)
+        Esegui(f, "Controlli_Istanzia_RISULTATI", True)
+        Dim risultati = Campo(f, "CtrHOME_Risultati1")
+        Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
+        Esegui(f, "Recupero_CertificazioniCalcolate_2013", False)
+
+        Dim unita = ClGlobal.edificio.UnitàImmobiliari.Single().GUID
+        Assert.Equal({unita}, CType(Campo(f, "lista_CertificazioniCalcolate_2016"), List(Of String)).ToArray())
+        Assert.True(File.Exists(Path.Combine(ClGlobal.folderTemp, "Certificazione_OUTPUT_1_" & unita & ".xml")))
+        Dim problemi As New clGestioneProblematicheCalcolo
+        problemi.CaricaDaXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False)
+        Assert.True(problemi.HaErroriGraviDiCalcolo())
+        Dim testi = problemi.Cast(Of clErrore).Select(Function(e) e.Descrizione).ToList()
+        Assert.Contains(testi, Function(e) e.StartsWith("Mancano i dati climatici") AndAlso e.Contains("Roma"))
+        Assert.Contains(testi, Function(e) e.StartsWith("Manca l´impianto di riscaldamento collegato alla zona 'Alloggio'"))
+    End Sub
+
 End Class
