@@ -78,7 +78,7 @@ Namespace System.Data.SqlServerCe
             End If
             Dim sql = SqlCeDialect.ToSqlite(CommandText)
             Dim cmd As New SqliteCommand(sql, Connection.Inner)
-            If Transaction IsNot Nothing Then cmd.Transaction = Transaction.Inner
+            If Transaction IsNot Nothing AndAlso Transaction.Inner.Connection IsNot Nothing Then cmd.Transaction = Transaction.Inner ' a committed one no longer binds it
             Dim used = SqlCeDialect.ParameterNames(sql)
             For Each p As SqlCeParameter In _parameters
                 If used.Contains(p.SqliteName) Then cmd.Parameters.Add(New SqliteParameter(p.SqliteName, p.SqliteValue()))

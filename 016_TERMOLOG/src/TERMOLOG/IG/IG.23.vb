@@ -368,7 +368,7 @@ Namespace TERMOLOG.IG
             End If
 
 
-            nuovaStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE_CLIMATIZZATO
+            nuovaStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE
 
             nuovaStruttura.idDb = pInputIDStruttura
             nuovaStruttura.TabellaDB = pInputTabellaDB

@@ -286,7 +286,7 @@ Partial Public Class IG
     Private sonoLogical As Boolean
     Private prof1 As System.Diagnostics.Stopwatch
     Private pModo3D As E_MODO_3D
-    Private dizioTipiTabelle As Dictionary(Of String, Integer)
+    Private dizioTipiTabelle As New Dictionary(Of String, Integer)
     Private p_mousex As Single
     Private p_mousey As Single
     Private GUIDPrimaStrutturaSelezionata As String
