@@ -65,7 +65,7 @@ Partial Public Class IG
         Terminale.istanzaDisegno.Colore = k.Linea.Color
         Terminale.istanzaDisegno.TipoFill = Drawing.Drawing2D.HatchStyle.BackwardDiagonal
 
-        Terminale.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.TERMINALE_TUBO
+        Terminale.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.TUBO
         Terminale.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
 
         Terminale.istanzaDisegno.Commento = "G=[g] ; H=[h]"

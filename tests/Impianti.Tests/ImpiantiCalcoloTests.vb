@@ -1,0 +1,56 @@
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Impianti
+Imports Xunit
+
+Public Class ImpiantiCalcoloTests
+
+    ' The design calculation of the plant window (its "Progetto" button, begun behind the licence check): a
+    ' generator at 70 °C with a 10 K drop feeds through a 16 mm pipe a radiator in a 1000 W room.
+    <Fact>
+    Public Sub ProgettoRadiatoreDelLocale()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "impc_" & Guid.NewGuid.ToString("N"))).FullName
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.pImpianto = New clImpianto2 With {.UsaDiametriImpostati = True}
+            Dim imp = ig.pImpianto
+            imp.collLocali.Add(New clLocaleImpianti With {.GUID = "L1", .NomeLocale = "Soggiorno", .Watt = 1000, .TempInterna = 20})
+            Dim gen As New clGeneratore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.GENERATORE}
+            Dim rad As New clRadiatore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.RADIATORE, .GUID_Locale = "L1", .Percentuale = 100, .Qn = 100, .n = 1.3, .a = 60, .c = 8, .d = 10}
+            gen.istanzaDisegno.Tf = 70 : gen.istanzaDisegno.DeltaTemp = 10
+            For Each o As clClasseBase In {gen, rad}
+                o.istanzaDisegno.Livello = ig.pEdificio.Livelli(0).Nome
+                imp.collOggetti.Add(o)
+            Next
+            gen.istanzaDisegno.Punti.Add(New PointF(0, 0)) : gen.istanzaDisegno.Porte.Add(New clPorta(0, 0))
+            rad.istanzaDisegno.Punti.Add(New PointF(5, 0)) : rad.istanzaDisegno.Porte.Add(New clPorta(5, 0))
+            ' the pipe drawn from the generator to the radiator, as two clicks give it
+            ig.pListaCLIC = New List(Of PointF) From {New PointF(0, 0), New PointF(5, 0)}
+            ig.Aggiungi_Impianto_Tubo(0, 0)
+            Dim tubo = imp.collOggetti.OfType(Of clTubo).Single()
+            tubo.FiInt = 16
+            tubo.istanzaDisegno.Porte.AddRange({New clPorta(0, 0), New clPorta(5, 0)})
+            ' what CalcoloSenzaRisultati does after the licence check
+            ig.Impianti_EliminaRisultati()
+            ig.Impianti_EliminaTubiNulli()
+            ig.Impianti_AggiornaAreePannelli()
+            imp.RicalcolaCodici()
+            ig.pCalcoliImpianto = New clCalcoliImpianto(imp)
+            ig.pCalcoliImpianto.CreaGeneratoreVirtuale()
+            ig.pCalcoliImpianto.calcolo_CreaAlbero(False)
+            ig.pCalcoliImpianto.EffettuaCalcoloCompleto(imp.Usa442, True, False, False)
+            ig.pCalcoliImpianto.EliminaGeneratoreVirtuale()
+            ' 1000 W at 10 K: 86 kg/h through pipe and generator; an element gives 100 W x (45 K / 50 K)^1.3 = 87.2 W,
+            ' so 12 elements (8 cm each); the pipe loses its unit loss over 5 m of supply and 5 m of return
+            Assert.True(ig.pCalcoliImpianto.CalcoloValido)
+            Assert.Equal(1000 / 10 / 1.163, tubo.istanzaCalcolo.Portata, 2)
+            Assert.Equal(1000 / 10 / 1.163, gen.istanzaCalcolo.Portata, 2)
+            Assert.Equal(100 * 0.9 ^ 1.3, rad.Efficienza, 2)
+            Assert.Equal(12, rad.numElementi)
+            Assert.Equal(96.0F, rad.Larghezza)
+            Assert.Equal(1.7, tubo.istanzaCalcolo.PerditaUnitaria, 1) ' 14.68 nu^0.25 rho G^1.75 / d^4.75, turbulent
+            Assert.Equal(10 * tubo.istanzaCalcolo.PerditaUnitaria, tubo.istanzaCalcolo.PerditaTot, 3)
+            Assert.Equal(tubo.istanzaCalcolo.PerditaTot, gen.istanzaCalcolo.PerditaTot)
+        End Using
+    End Sub
+End Class
