@@ -94,7 +94,7 @@ Partial Public Class clEN_ISO_DIS_52016
     Public Property LunghezzaCalcolo As Long
     Private Property TempoDiCalcoloLast As Single
     Private Property numConteggiTempoDiCalcolo As Single
-    Public Property Sonde As Dictionary(Of Integer, clEN_ISO_DIS_52016_Probes)
+    Public Property Sonde As New Dictionary(Of Integer, clEN_ISO_DIS_52016_Probes)
     Public Property SoleSemplice As Boolean
     Public Property latitudine As Double
     Public Property Longitudine As Double
