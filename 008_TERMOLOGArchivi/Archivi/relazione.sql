@@ -983,7 +983,7 @@ CREATE TABLE [Dispersioni] (
   [idstruttura] int,
   [k] float,
   [idlocale] int,
-  [verso] int,
+  [verso] nvarchar(255),
   [Codice] nvarchar(255),
   [crono] int,
   [nome] nvarchar(255),
@@ -1018,7 +1018,23 @@ CREATE TABLE [Dispersioni] (
   [Altezza1Netta] float,
   [Altezza2Netta] float,
   [BaseNetta] float,
-  [Sonda] bit
+  [Sonda] bit,
+  [Escludi] bit,
+  [xBari] float,
+  [yBari] float,
+  [zBari] float,
+  [Vx] float,
+  [Vy] float,
+  [hk] float,
+  [livello] int,
+  [Riflettanza] float,
+  [Sm] float,
+  [T] float,
+  [Avetro] float,
+  [epsilon] float,
+  [psi] float,
+  [FLDm] float,
+  [spenta] bit
 );
 
 CREATE TABLE [DispersioniNon] (
@@ -1027,7 +1043,7 @@ CREATE TABLE [DispersioniNon] (
   [idzona] int,
   [tipostru] int,
   [idstruttura] int,
-  [verso] int,
+  [verso] nvarchar(255),
   [Direzione] int,
   [gamma] float,
   [GUIDDispersione] nvarchar(255),

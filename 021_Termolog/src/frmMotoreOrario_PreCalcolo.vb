@@ -1003,8 +1003,8 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         MotoreOrario.general.CalcolaImpiantoOraPerOra = MotoreOrario.CalcolaImpiantoOraPerOra
 
         Dim zoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-        ' The filter value is the numeric zone id as text.
-        zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, ClGlobal.edificio, idZona.ToString, True, True, False)
+        ' The zone is found by its GUID, as the ZR filter reads it.
+        zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, ClGlobal.edificio, ClGlobal.prog.IstanzaProprieta.Zone(idZona).GUIDZona, True, True, False)
         ' Unless exactly one zone is found, the method stops. Apart from the three fields set
         ' above, general keeps whatever it held before.
         If zoneRiscaldate.Count <> 1 Then Exit Sub
@@ -1251,7 +1251,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
 
         Dim zoneRiscaldate As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
         If involucro Is Nothing Then
-            zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, edificioCorrente, idZona.ToString, True, True, False)
+            zoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.ZR, edificioCorrente, prog.IstanzaProprieta.Zone(idZona).GUIDZona, True, True, False)
         Else
             ' Assigning the dictionaries shares involucro's instances. Elements loaded here
             ' stay cached in involucro after the call.

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
@@ -23,11 +24,27 @@ Public Class FinestraApeTests
         Return f
     End Function
 
-    ''' <summary>The first zone as the envelope tab makes it (ctrDispersioni.CreaZona's call) and the project read back.</summary>
+    ''' <summary>A zone of 80 m² (216 m³ net) of the building's unit, written as the envelope tab's CreaZona writes it, and the project read back.</summary>
     Private Shared Sub UnaZona(f As frmTermolog)
-        TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona("", 0, 0, 0, 0, 2.7, 3, True, ClGlobal.edificio.UnitàImmobiliari.Item(0).GUID, 0, "", Nothing)
+        TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona("Alloggio", 80, 90, 216, 270, 2.7, 3, False, ClGlobal.edificio.UnitàImmobiliari.Item(0).GUID, 0, Guid.NewGuid().ToString(), Nothing)
         clDati.AggiornaDati_Comune_Zone_Strutture2(ClGlobal.folderTemp, f.progettoCorrente)
         Assert.Equal(1, f.progettoCorrente.IstanzaProprieta.gb_numZone)
+    End Sub
+
+    ''' <summary>A room of the zone with a 30 m² north wall to the outside (brick, 300 mm), written as the structure editor and the envelope table write them.</summary>
+    Private Shared Sub UnaParete(f As frmTermolog)
+        Dim parete As New TERMOLOG.Archivi.Elementi.Opaca With {.Nome = "Muro", .Codice = "M1", .Tipo = TERMOLOG.Archivi.Elementi.Opaca.TIPO_FRM_DB_PARETE, .Disposizione = "Verticale", .U = 1.4F}
+        Dim mattone As New TERMOLOG.Archivi.Elementi.Materiale With {.Nome = "Mattone", .Tipo = 1, .Spessore = 300, .Lambda = 0.5F, .Ro = 1800, .Capacita = 0.84F}
+        mattone.writeOnDB(ClGlobal.File_DB)
+        parete.Materiali.Add(mattone)
+        parete.writeOnDB(ClGlobal.File_DB, True)
+        Dim zona = f.progettoCorrente.IstanzaProprieta.gb_Zone(1).id
+        Dim locale As New Edificio.clLocale_11300(ClGlobal.prog, ClGlobal.folderTemp) With {.Descrizione = "Soggiorno", .SUtile = 80}
+        locale.writeOnDB(Nothing, ClGlobal.File_DB, zona)
+        Dim muro As New Edificio.clDispersione_11300 With {.IDZona = zona, .IDLocale = locale.Id, .IDStruttura = parete.Id, .Codice = "M1", .nome = "Muro",
+            .Verso = "Esterno", .Direzione = "N", .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA, .U = 1.4F, .AreaNetta = 30}
+        muro.WriteOnDB(clHelperDBSqlCE.getConnectionWrite(ClGlobal.File_DB), False)
+        clDati.AggiornaDati_Comune_Zone_Strutture2(ClGlobal.folderTemp, f.progettoCorrente)
     End Sub
 
     ''' <summary>The APE's XML as the print's APE export writes it (frmAPE2015_EsportaXML.EsportaXML, past the demo check,
@@ -47,6 +64,51 @@ Public Class FinestraApeTests
             Assert.Equal({"Via Roma 12", "1975", "2"}, {id.Element("indirizzo").Value, id.Element("annoCostruzione").Value, id.Element("piano").Value})
             Assert.Equal({"7", "301"}, {id.Element("catasto").Element("datiCatastali").Element("foglio").Value, id.Element("catasto").Element("datiCatastali").Element("particella").Value})
             Assert.Equal("1", ape.Element("datiGenerali").Element("numeroUnitaImmobiliari").Value)
+        End Using
+    End Sub
+
+    ''' <summary>The hourly dynamic calculation as the calculation tab's button runs it for an hourly (ISO 52016) project,
+    ''' past the handler's demo and licence checks (frmTermolog.Orario_Calcolo): the results page's hourly view, the
+    ''' pre-calculation dialog answered as the user does (ideal plant on 24 h, OK), the engine on its thread, the zone's hourly
+    ''' results written. No climate archive ships, so the project gets two winter days at 0 °C as an imported climate.</summary>
+    <Fact> Sub CalcoloOrario_RisultatiDalMotore52016()
+        Using f = NuovaRelazione()
+            UnaZona(f)
+            UnaParete(f)
+            f.progettoCorrente.Decreto = clProgetto.eDECRETO.Iso52016
+            ClGlobal.motoreh = Nothing
+            ClGlobal.getMotoreH.climate = Enumerable.Range(0, 48).Select(Function(i) New TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Climate With {
+                .year = 2010, .month = 1, .monthday = 1 + i \ 24, .day = 1 + i \ 24, .hour = 1 + i Mod 24, .week = 1, .tetae_air = 0, .H = 3, .vw = 2}).ToArray()
+            Privato(f, "Controlli_Istanzia_RISULTATI", True)
+            Dim ris = CType(GetType(frmTermolog).GetProperty("CtrHOME_Risultati1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), ctrHOME_Risultati)
+            ris.New_Load()
+            ris.CreateControl()
+            Dim finito = False
+            AddHandler ris.Orario_CalcoloTerminato, Sub(s, e) finito = True
+            Dim t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub(s, e)
+                                   For Each d In Application.OpenForms.OfType(Of frmMotoreOrario_PreCalcolo).ToList()
+                                       t.Stop()
+                                       For Each nome In {"PictureBox3_Click", "OK_Button_Click"}
+                                           d.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(d, {d, EventArgs.Empty})
+                                       Next
+                                   Next
+                               End Sub
+            t.Start()
+            ris.orario_calcola()
+            Dim limite = Now.AddMinutes(2)
+            While Not finito AndAlso Now < limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(5)
+            End While
+            Assert.True(finito)
+            Dim ore = XDocument.Load(TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.NomeFileCalcoloZona(f.progettoCorrente.IstanzaProprieta.gb_Zone(1).GUIDZona)).Root.Element("output_t").Elements("o").ToList()
+            ' every hour of the climate: the zone held at its 20 °C by the ideal plant, which needs heat against the 0 °C outside
+            Assert.Equal(48, ore.Count)
+            Assert.All(ore, Sub(o)
+                                Assert.InRange(Val(o.Attribute("t1").Value), 19.5, 20.5)
+                                Assert.True(Val(o.Attribute("f1").Value) > 0)
+                            End Sub)
         End Using
     End Sub
 
