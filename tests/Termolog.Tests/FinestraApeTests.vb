@@ -47,7 +47,7 @@ Public Class FinestraApeTests
         clDati.AggiornaDati_Comune_Zone_Strutture2(ClGlobal.folderTemp, f.progettoCorrente)
     End Sub
 
-    ''' <summary>The APE's XML as the print's APE export writes it (frmAPE2015_EsportaXML.EsportaXML, past the demo check,
+    ''' <summary>The APE's XML as the print's APE export writes it (frmAPE2015_EsportaXML.EsportaXML, behind its Academy/trial check,
     ''' its save dialog and the regional switch: the national v12 certificate of the unit) holds the project's data.</summary>
     <Fact> Sub APE_ScrittoConIDatiDelProgetto()
         Using f = NuovaRelazione()
