@@ -8,6 +8,8 @@
 -- StazioneProvincia) are left out, and Versioni is empty, so that every update step runs on the first copy.
 -- No rows. Column types are SQL Server Compact types: as in archiviogenerale.sql where that names the column,
 -- otherwise from the column's name (id/cmb/tipo int, bool bit, names and GUIDs nvarchar, Data datetime, else float).
+-- Locali e, epsilon, qmin, qinf default to 0: the IG's room INSERT leaves them out and its next step
+-- (Dispersioni_Zona_AggiornaDati) fills the defaults of exactly those rows where they are 0.
 -- Runs statement by statement (";" at line end) through the System.Data.SqlServerCe replacement, or with sqlite3.
 
 CREATE TABLE [Versioni] (
@@ -886,12 +888,12 @@ CREATE TABLE [Locali] (
   [cmbGradiTenutaAria] int,
   [n50] float,
   [cmbApertureEsposte] int,
-  [e] float,
+  [e] float DEFAULT 0,
   [cmbHLocaleSopraTerreno] int,
-  [epsilon] float,
+  [epsilon] float DEFAULT 0,
   [tetasu] float,
-  [qmin] float,
-  [qinf] float,
+  [qmin] float DEFAULT 0,
+  [qinf] float DEFAULT 0,
   [q] float,
   [deltaTeta] float,
   [Hv] float,
@@ -1018,7 +1020,22 @@ CREATE TABLE [Dispersioni] (
   [Altezza1Netta] float,
   [Altezza2Netta] float,
   [BaseNetta] float,
-  [Sonda] bit
+  [Sonda] bit,
+  [escludi] bit,
+  [avetro] float,
+  [t] float,
+  [psi] float,
+  [epsilon] float,
+  [sm] float,
+  [riflettanza] float,
+  [livello] int,
+  [xbari] float,
+  [ybari] float,
+  [zbari] float,
+  [vx] float,
+  [vy] float,
+  [hk] float,
+  [FLDm] float
 );
 
 CREATE TABLE [DispersioniNon] (

@@ -123,7 +123,7 @@ Public Class ClGlobal
         trasparente
         ' named by part 016 (IG)
         N = 10
-        Nessuno = 11
+        Nessuno = ESTERNO ' the IG's side of a wall to outside (Dispersioni_GetStruttura keeps an archived Esterno as Nessuno)
         Piano = 12
         Verso_est = 13
         Verso_esterno = 14

@@ -6,8 +6,8 @@ Imports Xunit
 Public Class IGLocaleTests
 
     ' A 5 x 4 m room drawn by its corners on a level of net height 2.7 m and given a zone from the IG's context
-    ' menu: the heat-loss save makes it the zone's room in the report database, and the zone takes its area
-    ' and volume.
+    ' menu, with four walls drawn on its sides: the heat-loss save makes it the zone's room in the report
+    ' database, the zone takes its area and volume, and the walls become the room's heat-loss rows.
     <Fact>
     Public Sub LocaleDisegnatoDiventaLocaleDellaZona()
         Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "igl_" & Guid.NewGuid().ToString("N"))).FullName
@@ -17,6 +17,16 @@ Public Class IGLocaleTests
         ClGlobal.prog = New clProgetto
         Dim zona As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, cartella) With {.Descrizione = "Alloggio", .boolGeometriaGrafica = True}
         Assert.True(zona.writeOnDB(Nothing, db))
+        ' the project's wall structure, as the archive writes it to the report database
+        Using cn As New SqlCeConnection("Data Source=" & db)
+            cn.Open()
+            Using c = cn.CreateCommand()
+                c.CommandText = "INSERT INTO Struttura (descrizione,disposizione,tipo,k,Spessore,DoveDisperdo,AreaImposta,Sfasamento_C1) VALUES ('Muratura','Verticale','Parete',0.8,300,'Esterno',0,0)"
+                c.ExecuteNonQuery()
+            End Using
+        End Using
+        clDati.AggiornaStrutture(cartella, ClGlobal.prog)
+        Dim muratura = ClGlobal.prog.IstanzaProprieta.gb_Strutture(1)
         Using ig As New TERMOLOG.IG.IG
             ig.IO_Nuovo()
             ig.progettoCorrente = ClGlobal.prog
@@ -26,6 +36,13 @@ Public Class IGLocaleTests
             ig.pEdificio.Livelli(0).Strutture.Cast(Of Struttura).Single(Function(s) s.IsLocale()).Grafica.Selezionata = True
             GetType(TERMOLOG.IG.IG).GetMethod("menuContestuale_AssociaZonaAlocali", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
                 Invoke(ig, {New ToolStripMenuItem With {.Name = "zona", .Tag = zona.Id}, EventArgs.Empty})
+            ' the wall command with that structure chosen: four walls on the room's sides, each click pair in turn
+            ig.pInputIDStruttura = CInt(muratura.id)
+            ig.pInputTabellaDB = "KS"
+            Dim angoli = {New PointF(0, 0), New PointF(5, 0), New PointF(5, 4), New PointF(0, 4)}
+            For k = 0 To 3
+                ig.Aggiungi_Involucro_Parete(angoli(k).X, angoli(k).Y, angoli((k + 1) Mod 4).X, angoli((k + 1) Mod 4).Y, ig.pInputIDStruttura, 0.3, False)
+            Next
             ig.Dispersioni_SalvaSuTabella(db, 20, ClGlobal.prog, New ToolStripProgressBar, False)
         End Using
         Using cn As New SqlCeConnection("Data Source=" & db)
@@ -39,6 +56,21 @@ Public Class IGLocaleTests
                     Assert.Equal(54.0, Convert.ToDouble(r(2)), 3)
                     Assert.Equal(20.0, Convert.ToDouble(r(3)), 3)
                     Assert.Equal(54.0, Convert.ToDouble(r(4)), 3)
+                    Assert.False(r.Read())
+                End Using
+            End Using
+            ' the four walls are the room's structures: gross area = length x level height (hPav + hNetta + hSof),
+            ' the wall structure's name and U
+            Using c = cn.CreateCommand()
+                c.CommandText = "SELECT d.nome, d.idstruttura, d.k, d.Area FROM Dispersioni d JOIN Locali l ON l.IDLocale = d.idlocale AND l.idzona = d.idZona ORDER BY d.Area"
+                Using r = c.ExecuteReader()
+                    For Each lato In {4.0, 4.0, 5.0, 5.0}
+                        Assert.True(r.Read())
+                        Assert.Equal("Muratura", r(0))
+                        Assert.Equal(muratura.id, Convert.ToInt64(r(1)))
+                        Assert.Equal(0.8, Convert.ToDouble(r(2)), 3)
+                        Assert.Equal(lato * (0.3 + 2.7 + 0.3), Convert.ToDouble(r(3)), 3)
+                    Next
                     Assert.False(r.Read())
                 End Using
             End Using

@@ -561,7 +561,7 @@ Namespace ElementiGrafici
             COPERTURE = 120
             Cupolino = 121
             CURVA = 122
-            Disperdente_chiuso_muro = 123
+            Disperdente_chiuso_muro = E_PARETE ' the drawn wall (IG wall-room link), one kind with PARETE
             Disperdente_chiuso_su_terreno = 124
             E_Muro_esterno = 125
             E_Pavimento_controterra = 126
@@ -611,7 +611,7 @@ Namespace ElementiGrafici
             Lucernario = 167
             MISURABASE = 168
             MISURAPONTE = 169
-            muro = 170
+            muro = E_PARETE ' the drawn wall (IG outline builder), one kind with PARETE
             Muro_adiacente = 171
             MURO_CONTROTERRA = 172
             MURO_ESTERNO = 173
@@ -650,7 +650,7 @@ Namespace ElementiGrafici
             PARETE_LOCALE = 203
             PARETE_MURATURA = 204
             PARETE_PERIMETRALE = 205
-            PARETE_SENZA_PAVIMENTO = 206
+            PARETE_SENZA_PAVIMENTO = E_PARETE ' the drawn wall (IG heat-loss wall rows), one kind with PARETE
             PARETE_SENZA_PAVIMENTO_ZR = 207
             PareteBase = 208
             PareteBaseMono = 209

@@ -118,7 +118,9 @@ Partial Public Class IG
                         ' polygon, with every point at height 0.
                         d.Grafica.Punti3D = New List(Of Archivi.Punto3D)
                         h = 0
-                        pol = d.Grafica.GetPoligono(0, 0, Nothing)
+                        ' A wall keeps only its two axis points in Punti; its plan outline is
+                        ' GetPoligonoMuro, the four corners from the axis, thickness and alignment.
+                        pol = d.GetPoligonoMuro()
 
                         ' A wall with no usable polygon is queued for removal. Continue For skips
                         ' its thickness and the link reset.
