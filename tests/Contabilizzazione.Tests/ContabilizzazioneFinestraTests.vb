@@ -1,0 +1,86 @@
+Imports TERMOLOG.Archivi.Contabilizzazione
+Imports TERMOLOG.Contabilizzazione
+Imports Syncfusion.Windows.Forms.Grid
+Imports Xunit
+
+Public Class ContabilizzazioneFinestraTests
+
+    ' The window reads the archive in the user's folder, where the program's setup puts it, beside the projects folder.
+    Shared Sub New()
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Progetti.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+    End Sub
+
+    ' A building with one riser and one 1163 W radiator on it; ΔT 10 K.
+    Private Shared Function Condominio(nome As String) As Condominio
+        Dim condo As New Condominio With {.Nome = nome, .DeltaT = 10, .TMandata = 70}
+        Dim edi As New Edificio With {.Nome = "Scala A"}
+        Dim ui As New Appartamento With {.Nome = "Interno 1"}
+        Dim amb As New Ambiente With {.Nome = "Soggiorno"}
+        Dim rad As New Radiatore With {.Codice = "RAD-1", .PotenzaRadiatore = 1163}
+        amb.Radiatori.Add(rad)
+        ui.Ambienti.Add(amb)
+        edi.Appartamenti.Add(ui)
+        Dim distr As New Distribuzione With {.Nome = "Anello"}
+        Dim mont As New Montante With {.Nome = "Colonna 1"}
+        mont.Terminali.Add(New TerminaleEmissione With {.TerminaleSX = True, .GUIDRadSx = rad.GUID, .NomeSx = rad.Codice})
+        distr.Montanti.Add(mont)
+        edi.Distribuzioni.Add(distr)
+        condo.Edifici.Add(edi)
+        Return condo
+    End Function
+
+    Private Shared Sub Premi(f As frmMAIN, gestore As String)
+        GetType(frmMAIN).GetMethod(gestore, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ' Compute from the window (Calcola in the thermoregulation tab): the radiator's 1163 W at ΔT 10 K
+    ' takes G = 1163 / 10 / 1.163 = 100 l/h; the building's row of the results grid shows flow and power.
+    <Fact>
+    Public Sub CalcolaTermoregolazione_MostraPortataEPotenzaDellEdificio()
+        Using f As New frmMAIN
+            Assert.True(f.IO_Nuovo(True))
+            Globale.ilCondo = Condominio("Calcolo")
+            Premi(f, "btnTermoReg_Calcola_Click")
+            Dim edi As Edificio = Globale.ilCondo.Edifici(0)
+            Assert.Equal(1163, edi.Risultati.Q, 3)
+            Assert.Equal(100, edi.Risultati.G, 3)
+            Dim g = CType(f.Controls.Find("gridPerdite", True)(0), GridControl)
+            Dim riga = Enumerable.Range(1, g.RowCount).First(Function(r) g(r, 2).Text = "Scala A")
+            Assert.Equal(100.ToString("N0"), g(riga, 3).Text)
+            Assert.Equal(1163.ToString("N0"), g(riga, 5).Text)
+        End Using
+    End Sub
+
+    ' Export from the window (Esporta XLS in the thermoregulation tab): it computes and writes
+    ' <condominium>_termoregolazione.xls in the projects folder, the pressure-loss sheet first; the
+    ' question whether to open it is answered by closing it.
+    <Fact>
+    Public Sub EsportaTermoregolazioneXLS_ScriveIlFoglioDeiRisultati()
+        Dim nome = "Export_" & Guid.NewGuid.ToString("N")
+        Dim file = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Progetti, nome & "_termoregolazione.xls").Replace("\"c, IO.Path.DirectorySeparatorChar)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Using f As New frmMAIN
+            Assert.True(f.IO_Nuovo(True))
+            Globale.ilCondo = Condominio(nome)
+            Premi(f, "btnTermoReg_EsportaXLS_Click")
+        End Using
+        t.Dispose()
+        Assert.True(IO.File.Exists(file))
+        Dim xls As New Syncfusion.XlsIO.ExcelEngine
+        Dim wks = xls.Excel.Workbooks.Open(file).Worksheets(0)
+        Assert.Equal("Risultati generali", wks.Name)
+        Dim cella = wks.FindFirst("Scala A", Syncfusion.XlsIO.ExcelFindType.Text)
+        Assert.NotNull(cella)
+        Assert.Equal(1163, wks(cella.Row, cella.Column + 3).Number, 3)
+        IO.File.Delete(file)
+    End Sub
+End Class

@@ -1,0 +1,54 @@
+Imports System.IO
+Imports LogicalTool.Camino
+Imports Syncfusion.DocIO.DLS
+Imports Xunit
+
+Public Class CaminoFinestraTests
+
+    ' Print from the window: on the Stampa page the description typed there and the power computed from the
+    ' values typed on the Calcolo page go into the declaration template's «Asseverazione» group when its button is pressed.
+    <Fact>
+    Public Sub Asseverazione_dalla_pagina_Stampa()
+        Dim tpl = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Asseverazione_camino_aperto.doc")
+        Directory.CreateDirectory(Path.GetDirectoryName(tpl))
+        Dim d As New WordDocument()
+        Dim p = d.AddSection().AddParagraph()
+        For Each campo In {"TableStart:Asseverazione", "Descrizione", "Aperto_Chiuso", "Potenza_focolare", "TableEnd:Asseverazione"}
+            p.AppendField(campo, Syncfusion.DocIO.FieldType.FieldMergeField)
+        Next
+        d.Save(tpl)
+        Dim out = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "Asseverazione_camino_aperto.doc")
+        If File.Exists(out) Then File.Delete(out)
+
+        Using f As New frmPotenzaCamino
+            f.Show()
+            Application.DoEvents()
+            Dim avanti = CType(f.Controls.Find("btnAvanti", True)(0), Button)
+            avanti.PerformClick()
+            For Each v In {("txtAltitudine", "0"), ("txtArea", "700"), ("txtAltezza", "10"), ("txtCurve", "0"), ("txtLunghezza", "0")}
+                CType(f.Controls.Find(v.Item1, True)(0), RensaTra.Controlli.LogicalTextBox).Value = v.Item2
+            Next
+            CType(f.Controls.Find("cmbCaminetto", True)(0), ComboBox).SelectedIndex = clCalcoloPotenza.TipoCaminetto.Aperto
+            CType(f.Controls.Find("cmbCombustibile", True)(0), ComboBox).SelectedIndex = clCalcoloPotenza.TipoCombustibile.Solido
+            avanti.PerformClick()
+            Dim stampa = f.Controls.Find("btnAsseverazione", True)(0).Parent
+            While Not TypeOf stampa Is ctrStampaPotenzaCamino
+                stampa = stampa.Parent
+            End While
+            stampa.Controls.Find("txtDescrizione", True)(0).Text = "Camino del soggiorno"
+            Try
+                GetType(ctrStampaPotenzaCamino).GetMethod("btnAsseverazione_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(stampa, {Nothing, EventArgs.Empty})
+            Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
+                ' the document is written; no program on this machine opens .doc files
+            End Try
+            f.Close()
+        End Using
+
+        Assert.True(File.Exists(out), "no declaration")
+        Dim testo = New WordDocument(out).GetText()
+        Assert.Contains("Camino del soggiorno", testo)
+        Assert.Contains("Aperto", testo)
+        ' H = 10 - 1 = 9 m, S = 700 cm²: P = 700 * 3 / 0.03 = 70000 kcal/h = 81.41 kW
+        Assert.Contains((70000 * 0.001163).ToString("N2"), testo)
+    End Sub
+End Class
