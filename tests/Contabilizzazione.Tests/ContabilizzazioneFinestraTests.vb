@@ -83,4 +83,40 @@ Public Class ContabilizzazioneFinestraTests
         Assert.Equal(1163, wks(cella.Row, cella.Column + 3).Number, 3)
         IO.File.Delete(file)
     End Sub
+    ' New from the wizard the window opens at start (Nuovo condominio): the name typed on the first page and the
+    ' counts of the second (defaults 1 building, 1 floor, 3 flats, 3 rooms) make the condominium; the rooms
+    ' take the names typed one a line on the radiators page.
+    <Fact>
+    Public Sub WizardNuovoCondominio_CreaEdificiAppartamentiELocali()
+        Globale.ilCondo = New Condominio
+        Using w As New frmWizard
+            w.Show()
+            Application.DoEvents()
+            Dim wiz = w.Controls.Find("Wizard1", True)(0)
+            Dim pulsante = Function(testo As String) AllControls(wiz).OfType(Of Button).First(Function(b) b.Text = testo)
+            CType(w.Controls.Find("RadioButton1", True)(0), RadioButton).Checked = True
+            pulsante("Next >").PerformClick()
+            w.Controls.Find("txtCondominio", True)(0).Text = "Condominio Aurora"
+            pulsante("Next >").PerformClick()
+            pulsante("Next >").PerformClick()
+            w.Controls.Find("txtNomiLocali", True)(0).Text = "Cucina" & vbCrLf & "Bagno" & vbCrLf & "Studio"
+            pulsante("Finish").PerformClick()
+            Assert.Equal(DialogResult.OK, w.DialogResult)
+        End Using
+        Dim condo = Globale.ilCondo
+        Assert.Equal("Condominio Aurora", condo.Nome)
+        Assert.Equal(1, condo.Edifici.Count)
+        Dim e As Edificio = condo.Edifici(0)
+        Assert.Equal({"Appartamento 1", "Appartamento 2", "Appartamento 3"}, e.Appartamenti.Cast(Of Appartamento).Select(Function(a) a.Nome).ToArray())
+        Assert.Equal({"Cucina", "Bagno", "Studio"}, CType(e.Appartamenti(2), Appartamento).Ambienti.Cast(Of Ambiente).Select(Function(a) a.Nome).ToArray())
+    End Sub
+
+    Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
+        For Each x As Control In c.Controls
+            Yield x
+            For Each y In AllControls(x)
+                Yield y
+            Next
+        Next
+    End Function
 End Class
