@@ -48,11 +48,11 @@ Namespace DevComponents.DotNetBar
                 Dim bi As ButtonItem = DirectCast(item, ButtonItem)
                 Dim img As System.Drawing.Image = bi.Image
                 If img Is Nothing AndAlso Images IsNot Nothing AndAlso bi.ImageIndex >= 0 AndAlso bi.ImageIndex < Images.Images.Count Then img = Images.Images(bi.ImageIndex)
-                Dim b As New System.Windows.Forms.Button With {.Text = item.Text, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
+                Dim b As New System.Windows.Forms.Button With {.Text = item.Text, .Tag = item, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
                 AddHandler b.Click, Sub() item.RaiseClick()
                 c = b
             Else
-                c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True}
+                c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True, .Tag = item}
                 If TypeOf item Is LabelItem Then AddHandler c.DoubleClick, Sub() DirectCast(item, LabelItem).RaiseDoubleClick()
             End If
             c.Visible = item.Visible
