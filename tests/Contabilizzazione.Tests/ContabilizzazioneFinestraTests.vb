@@ -111,6 +111,31 @@ Public Class ContabilizzazioneFinestraTests
         Assert.Equal({"Cucina", "Bagno", "Studio"}, CType(e.Appartamenti(2), Appartamento).Ambienti.Cast(Of Ambiente).Select(Function(a) a.Nome).ToArray())
     End Sub
 
+    ' Compute of the thousandths from the window (the tree's Millesimi node): with the UNI 10200 sharing on the
+    ' heating needs, 3000 and 1000 kWh give 750 and 250 ‰, shown in the unit's row of the thousandths table.
+    <Fact>
+    Public Sub NodoMillesimi_CalcolaIMillesimiDaiFabbisogni()
+        Dim condo As New Condominio With {.Nome = "Millesimi"}
+        With condo.Contabilizzazione.DatiGenerali
+            .RipartizioneUNI10200 = True
+            .ServizioH = True
+            .Criterio_ServizioH = RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
+        End With
+        Dim edi As New Edificio With {.Nome = "Scala A"}
+        edi.Appartamenti.Add(New Appartamento With {.Nome = "Interno 1", .Qh_ui_cli = 3000})
+        edi.Appartamenti.Add(New Appartamento With {.Nome = "Interno 2", .Qh_ui_cli = 1000})
+        condo.Edifici.Add(edi)
+        Using f As New frmMAIN
+            Assert.True(f.IO_Nuovo(True))
+            Globale.ilCondo = condo
+            GetType(frmMAIN).GetMethod("CtrAlbero1_NodeSelected", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {ctrAlbero.E_LIVELLO.CONTABILIZZAZIONE_MILLESIMI, ""})
+            Assert.Equal(750, CType(edi.Appartamenti(0), Appartamento).Mill_cli, 6)
+            Dim g = CType(f.Controls.Find("gridMillesimi", True)(0), GridControl)
+            Dim riga = Enumerable.Range(1, g.RowCount).First(Function(r) Enumerable.Range(1, g.ColCount).Any(Function(c) g(r, c).Text = "Interno 2"))
+            Assert.Contains(250.ToString("N3"), Enumerable.Range(1, g.ColCount).Select(Function(c) g(riga, c).Text))
+        End Using
+    End Sub
+
     Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x
