@@ -619,3 +619,90 @@ CREATE TABLE [ValvoleSicurezza] (
 INSERT INTO [Produttore] ([IDProduttore],[RagioneSociale],[Visibile]) VALUES (1,'Produttore esempio',1);
 INSERT INTO [VasiEspansione] ([IDVaso],[IDProduttore],[Nome],[Modello],[Tipo],[CapacitaLT],[PressioneMaxBAR],[RaccordoPOLLICI],[PressionePrecaricaBAR],[TempMaxC],[TempMinC],[Visibile]) VALUES (1,1,'VE 80','VE 80',2,80,6,7,1.5,99,-10,1);
 INSERT INTO [ValvoleSicurezza] ([IDValvola],[IDProduttore],[Nome],[Modello],[EntrataPOLLICI],[EntrataMinMM],[UscitaPOLLICI],[UscitaMinMM],[PTaraturaBAR],[Sovrappressione],[PScaricoBAR],[KEfflusso],[PortataScaricoKGH],[PotenzialitaKW],[TempMaxC],[Visibile]) VALUES (1,1,'VS 3 bar','VS 3 bar',7,15,9,20,3,10,3.3,0.4,650,300,110,1);
+
+-- Contacts: Anagrafica and its lookup tables, with the columns that 008's DAAnagrafica / clAnagrafica
+-- (GetCommandParameters and DataAccess.AddCommandParametersDefault, sizes as declared there), clCollezione_Anagrafica,
+-- UcRicercaAnagrafica and 023's archive upgrade (Soggetto, Ruolo, DatiUguali DEFAULT(0)) name against them.
+-- Appellativo's text is cut at 50 and its abbreviation at 20 by InsertNewAppellativo.
+CREATE TABLE [Anagrafica] (
+  [IDAnagrafica] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Nome] nvarchar(200),
+  [Cognome] nvarchar(200),
+  [Titolo] int,
+  [CF] nvarchar(16),
+  [PIVA] nvarchar(11),
+  [indirizzo_abitazione] nvarchar(200),
+  [civico_abitazione] nvarchar(4),
+  [ID_citta_abitazione] int,
+  [CAP_abitazione] nvarchar(5),
+  [StatoAbitazione] nvarchar(150),
+  [ComuneEstero_abitazione] nvarchar(100),
+  [tel_abitazione] nvarchar(50),
+  [cell_abitazione] nvarchar(50),
+  [fax_abitazione] nvarchar(50),
+  [indirizzo_studio] nvarchar(200),
+  [civico_studio] nvarchar(4),
+  [ID_citta_studio] int,
+  [CAP_studio] nvarchar(5),
+  [StatoStudio] nvarchar(150),
+  [ComuneEstero_studio] nvarchar(100),
+  [tel_studio] nvarchar(50),
+  [cell_studio] nvarchar(50),
+  [fax_studio] nvarchar(50),
+  [IDAlboProfessionale] int,
+  [Niscrizionealboprofessionale] nvarchar(20),
+  [IDAlboCertificatori] int,
+  [Niscrizionealbocertificatori] nvarchar(20),
+  [Sito] nvarchar(255),
+  [email] nvarchar(255),
+  [DatiStudio] bit,
+  [skype] nvarchar(255),
+  [Codice] nvarchar(73),
+  [Protetto] bit,
+  [Impresa] bit,
+  [RagioneSociale] nvarchar(200),
+  [IscrizioneCCIAA] nvarchar(20),
+  [titoloStudio] int,
+  [tipoLegge90] int,
+  [Obsoleto] bit,
+  [IDAccess] int,
+  [ID_citta_nascita] int,
+  [ComuneEstero_nascita] nvarchar(100),
+  [DataNascita] datetime,
+  [sync] bit,
+  [Soggetto] tinyint DEFAULT 0,
+  [Ruolo] tinyint DEFAULT 0,
+  [DatiUguali] bit DEFAULT 0,
+  [GUID] nvarchar(68),
+  [Cloud] bit,
+  [DataModifica] datetime,
+  [Autore] int,
+  [Percorso] nvarchar(255),
+  [Visibile] bit,
+  [Bloccato] bit,
+  [Programma] tinyint,
+  [RicavatoDa] int,
+  [Preferito] bit,
+  [note] ntext,
+  [Immagine] image
+);
+CREATE TABLE [Appellativo] (
+  [IDAppellativo] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Appellativo] nvarchar(50),
+  [Abbreviazione] nvarchar(20)
+);
+CREATE TABLE [TitoloStudio] (
+  [IDTitolo] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Titolo] nvarchar(255)
+);
+CREATE TABLE [AlboProfessionale] (
+  [IDAlbo] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Albo] nvarchar(255)
+);
+CREATE TABLE [AlboCertificatori] (
+  [IDAlbo] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Albo] nvarchar(255)
+);
+-- the two study titles that 008's archive upgrade (AggiornaDB.AggiornamentoDBsqlce_v212, "Titoli di studio per CENED") adds
+INSERT INTO [TitoloStudio] ([Titolo]) VALUES ('Diploma di tecnico superiore - Area efficienza energetica');
+INSERT INTO [TitoloStudio] ([Titolo]) VALUES ('Laurea magistrale in scienze e tecnologie della chimica industriale');

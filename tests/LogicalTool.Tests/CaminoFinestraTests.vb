@@ -6,14 +6,22 @@ Imports Xunit
 Public Class CaminoFinestraTests
 
     ' Print from the window: on the Stampa page the description typed there and the power computed from the
-    ' values typed on the Calcolo page go into the declaration template's «Asseverazione» group when its button is pressed.
+    ' values typed on the Calcolo page go into the declaration template's «Asseverazione» group when its button is pressed;
+    ' the technician picked there is a contact saved in the archive (the contact editor's save), read back for the print.
     <Fact>
     Public Sub Asseverazione_dalla_pagina_Stampa()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim tecnico As New TERMOLOG.Archivi.Elementi.clAnagrafica With {.Nome = "Mario", .Cognome = "Rossi", .cf = "RSSMRA70A01H501U"}
+        tecnico.IDtitolo = TERMOLOG.Archivi.ArchivioGenerale.DAAnagrafica.InsertNewAppellativo(TERMOLOG.Strumenti.Programma.Nome_db(), "Ingegnere", "Ing.")
+        Assert.True(tecnico.WriteOnDBSqlce() AndAlso tecnico.ID > 0, "contact not saved")
+
         Dim tpl = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Asseverazione_camino_aperto.doc")
         Directory.CreateDirectory(Path.GetDirectoryName(tpl))
         Dim d As New WordDocument()
         Dim p = d.AddSection().AddParagraph()
-        For Each campo In {"TableStart:Asseverazione", "Descrizione", "Aperto_Chiuso", "Potenza_focolare", "TableEnd:Asseverazione"}
+        For Each campo In {"TableStart:Asseverazione", "DatiStudio", "DatiStudio_CF", "Descrizione", "Aperto_Chiuso", "Potenza_focolare", "TableEnd:Asseverazione"}
             p.AppendField(campo, Syncfusion.DocIO.FieldType.FieldMergeField)
         Next
         d.Save(tpl)
@@ -36,6 +44,10 @@ Public Class CaminoFinestraTests
                 stampa = stampa.Parent
             End While
             stampa.Controls.Find("txtDescrizione", True)(0).Text = "Camino del soggiorno"
+            Dim cmbTecnico = CType(stampa.Controls.Find("cmbTecnico", True)(0), TERMOLOG.Archivi.Lookup.ComboAnagrafica)
+            cmbTecnico.RefreshDB()
+            cmbTecnico.ID = tecnico.ID
+            Assert.Equal(tecnico.ID, cmbTecnico.ID)
             Try
                 GetType(ctrStampaPotenzaCamino).GetMethod("btnAsseverazione_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(stampa, {Nothing, EventArgs.Empty})
             Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
@@ -47,6 +59,8 @@ Public Class CaminoFinestraTests
         Assert.True(File.Exists(out), "no declaration")
         Dim testo = New WordDocument(out).GetText()
         Assert.Contains("Camino del soggiorno", testo)
+        Assert.Contains("Ing. Mario Rossi", testo)
+        Assert.Contains("RSSMRA70A01H501U", testo)
         Assert.Contains("Aperto", testo)
         ' H = 10 - 1 = 9 m, S = 700 cm²: P = 700 * 3 / 0.03 = 70000 kcal/h = 81.41 kW
         Assert.Contains((70000 * 0.001163).ToString("N2"), testo)
