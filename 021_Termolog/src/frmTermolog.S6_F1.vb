@@ -101,6 +101,8 @@ Partial Public Class frmTermolog
         On Error Resume Next
         If salva Then progettoCorrente.Salva(False)
         Relazione_AggiornaIstanzaProgetto()
+        ' the new instance reads zones, structures and climate again from the report, as the open does
+        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         ctrHOME_datiGenerali1.New_Load()
         ctrHOME_datiGenerali1.FlipModificato(False)
         Generale_AggiornaCaptionMDI_ConRelazione()
