@@ -497,7 +497,8 @@ CREATE TABLE [Caldaie] (
 );
 INSERT INTO [Caldaie] ([tipo],[marca],[modello],[descrizione],[utilizzo],[Fluido],[sistemagenerazione],[100Pu1],[PnTarga],[preferito],[protetto],[Visibile],[GUID]) VALUES (1,'Generica','Caldaia a condensazione 24 kW','Caldaia murale a condensazione',2,1,0,24,24,0,1,1,'0f6c2b8e-7a4d-4c1e-9b7a-5d2e8c9f1a02');
 -- The municipalities' archive (Regione, Provincia, Comune): the tables and columns the code reads and writes
--- (DAComune), without rows; the panels that fill province and postcode lists from them open on an empty list.
+-- (DAComune, with DataAccess's default columns), without rows; the panels that fill province and postcode lists from
+-- them open on an empty list.
 CREATE TABLE [Regione] (
   [IDRegione] INTEGER PRIMARY KEY AUTOINCREMENT,
   [Regione] nvarchar(100),
@@ -557,7 +558,49 @@ CREATE TABLE [Comune] (
   [ZonaVento_2013] tinyint,
   [Calcolato_2013] bit,
   [Nazione] nvarchar(100),
-  [TimeZone] numeric(18,4)
+  [TimeZone] numeric(18,4),
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Autore] int, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint,
+  [RicavatoDa] int, [Preferito] bit, [note] ntext, [Immagine] image
+);
+-- The municipalities' monthly climate data (UNI 10349, the "_2013" members of Elementi.Comune: DAT_Irrad, Comune's
+-- read and write) and the weather stations the municipality editors compute them from (DAStazione, Elementi.Stazione),
+-- in the column order the code reads by position (DAT_Irrad.HasDatiClimatici_2013). No rows: the data is the user's.
+CREATE TABLE [Comune_T_Irrad_2013] (
+  [IDComuneTIrrad] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDComune] int,
+  [mese] tinyint,
+  [temperatura] numeric(18,4),
+  [irrad_dir_orizz] numeric(18,4),
+  [irrad_dif_oriz] numeric(18,4),
+  [Pa] numeric(18,4),
+  [DeltaTheta] numeric(18,4)
+);
+CREATE TABLE [Stazioni] (
+  [IDStazione] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Stazione] nvarchar(100),
+  [IDProvincia] int,
+  [LongitudineG] smallint,
+  [LongitudineM] tinyint,
+  [LongitudineS] tinyint,
+  [LatitudineG] smallint,
+  [LatitudineM] tinyint,
+  [LatitudineS] tinyint,
+  [Altezza] smallint,
+  [TMax] numeric(18,4),
+  [DeltaTMax] numeric(18,4),
+  [VelVento] numeric(18,4),
+  [DirVento] tinyint,
+  [ZonaVento] tinyint
+);
+CREATE TABLE [Stazione_T_Irrad] (
+  [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDStazione] int,
+  [mese] tinyint,
+  [temperatura] numeric(18,4),
+  [irrad_dir_orizz] numeric(18,4),
+  [irrad_dif_oriz] numeric(18,4),
+  [Pa] numeric(18,4),
+  [DeltaTheta] numeric(18,4)
 );
 -- Producers, expansion vessels and safety valves (the INAIL program's pages pick them by producer and model).
 CREATE TABLE [Produttore] (

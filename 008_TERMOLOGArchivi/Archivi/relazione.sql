@@ -67,7 +67,22 @@ CREATE TABLE [Comune] (
   [RicavatoDa] nvarchar(255),
   [provincia] nvarchar(100),
   [TMax_2009] float,
-  [DeltaTMax_2009] float
+  [DeltaTMax_2009] float,
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint,
+  [Preferito] bit, [note] ntext, [Immagine] image
+);
+
+-- The project's municipality's monthly climate data, as in archiviogenerale.sql (frm_Comune and
+-- CopiaComune_DaArchivioaRelazione write them here, the calculation reads them).
+CREATE TABLE [Comune_T_Irrad_2013] (
+  [IDComuneTIrrad] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDComune] int,
+  [mese] tinyint,
+  [temperatura] numeric(18,4),
+  [irrad_dir_orizz] numeric(18,4),
+  [irrad_dif_oriz] numeric(18,4),
+  [Pa] numeric(18,4),
+  [DeltaTheta] numeric(18,4)
 );
 
 CREATE TABLE [Materiali] (

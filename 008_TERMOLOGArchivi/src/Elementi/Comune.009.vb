@@ -20,13 +20,13 @@ Partial Public Class Comune
         End Set
     End Property
 
-    ''' <summary>The 2013 data come from the station of the province (IDStazioneProvincia).</summary>
+    ''' <summary>The 2013 data come from the station of the province (IDStazioneProvincia); column StazioneProvincia.</summary>
     Public Property DatiClimaticiProvincia As Boolean
         Get
-            Return altriCampi.ContainsKey("DatiClimaticiProvincia") AndAlso Not IsDBNull(altriCampi("DatiClimaticiProvincia")) AndAlso CBool(altriCampi("DatiClimaticiProvincia"))
+            Return altriCampi.ContainsKey("StazioneProvincia") AndAlso Not IsDBNull(altriCampi("StazioneProvincia")) AndAlso CBool(altriCampi("StazioneProvincia"))
         End Get
         Set(value As Boolean)
-            altriCampi("DatiClimaticiProvincia") = value
+            altriCampi("StazioneProvincia") = value
         End Set
     End Property
 

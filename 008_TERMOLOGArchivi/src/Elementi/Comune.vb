@@ -560,6 +560,8 @@ Partial Public Class Comune
             Case "dirvento_2013" : Return CInt(DirVento_2013)
             Case "zonavento_2013" : Return CInt(ZonaVento_2013)
             Case "calcolato_2013" : Return Calcolato_2013
+            Case "stazioneprovincia" : Return DatiClimaticiProvincia
+            Case "biomassa" : Return ZonaBiomassa <> 0
             Case "datamodifica" : Return Now
         End Select
         If altriCampi.ContainsKey(campo) AndAlso Not IsDBNull(altriCampi(campo)) Then Return altriCampi(campo)
