@@ -262,7 +262,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
         If ZoneRiscaldate Is Nothing Then
 
             ZoneRiscaldate = New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
-            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.UI, ClGlobal.edificio, "", False, False, False)
+            ZoneRiscaldate.RetrieveFromDB(Nothing, Archivi.Edificio.clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, "", False, False, False)
 
         End If
         ' These checks match Controlla but also show a message. Nothing is created unless every

@@ -45,6 +45,8 @@ Partial Public Class frmTermolog
             Directory.CreateDirectory(FolderTemp)
         End If
         ClGlobal.IO_CreaSubDirectories(FolderTemp)
+        ' the zones' plant branches and rooms' ventilation are kept in input (ZR_Ramificazioni_*.xml, the name the code writes them under)
+        Directory.CreateDirectory(Path.Combine(FolderTemp, "input"))
         File.Copy(Programma.Nome_dbRelazioneVuota, Path.Combine(FolderTemp, "relazione.rel"), True)
         AggiornaDB.AggiornaRelazioneSDF(Programma.Nome_dbRelazioneCorrente(FolderTemp), False)
 

@@ -127,6 +127,28 @@ Public Class FinestraTests
 
         Dim f = NuovoProgettoConParete(0)
         TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
+        Using impianto As New Termolog.frmSI_NuovoConGeneratore
+            impianto.Show()
+            Campo(impianto, "chkRisc").Checked = True
+            Campo(impianto, "chkIdro").Checked = True
+            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            Dim h = Campo(impianto, "ctrH")
+            Campo(h, "chkRAD_H").Checked = True
+            Console.WriteLine("gen: " & Campo(h, "cmbRisc_Idronico").Items.Count & " idx " & Campo(h, "cmbRisc_Idronico").SelectedIndex)
+            Console.WriteLine("pan: " & Campo(h, "PanelHAria").Enabled & " idro " & Campo(h, "chkIdronico").Checked & " SI " & ClGlobal.edificio.SistemiImpiantistici_H.Count)
+            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            Console.WriteLine("dr: " & impianto.DialogResult.ToString())
+            Console.WriteLine("zr rami: " & Campo(h, "ZoneRiscaldate")(0).Ramificazioni_H.Count & " id " & Campo(h, "ZoneRiscaldate")(0).Id & " ft " & ClGlobal.folderTemp)
+            Console.WriteLine("za: " & If(Campo(h, "ZoneAttive_idronico") Is Nothing, "nothing", CStr(Campo(h, "ZoneAttive_idronico").Count)) & " zr " & If(Campo(h, "ZoneRiscaldate") Is Nothing, "nothing", CStr(Campo(h, "ZoneRiscaldate").Count)) & " rad " & Campo(h, "chkRAD_H").Checked)
+        End Using
+        Dim zr As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
+        zr.readFromDB(Nothing, ClGlobal.prog.IstanzaProprieta.gb_Zone(1).id, True, True)
+        zr.Recupera_Ramificazioni_2013()
+        Console.WriteLine("rami: " & zr.Get_Ramificazioni_H_Attive().Count & " SI " & ClGlobal.edificio.SistemiImpiantistici_H.Count)
+        If zr.Ramificazioni_H IsNot Nothing Then Console.WriteLine("rami tutte: " & zr.Ramificazioni_H.Count & " " & String.Join(",", ClGlobal.edificio.SistemiImpiantistici_H.Cast(Of Object).Select(Function(x) x.Nome & "/" & x.GUID)))
+        For Each r In If(zr.Ramificazioni_H, New cl_Collezione_Ramificazioni_H)
+            Console.WriteLine("ram " & r.Stato & " " & r.boolAttiva_2013 & " " & r.GUID_SI)
+        Next
         Esegui(f, "Controlli_Istanzia_RISULTATI", True)
         Dim risultati = Campo(f, "CtrHOME_Risultati1")
         Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
