@@ -85,6 +85,22 @@ CREATE TABLE [Comune_T_Irrad_2013] (
   [DeltaTheta] numeric(18,4)
 );
 
+-- The generators of the report's plants (clGeneratore_DB, clCollezioneGeneratore_DB): one row per generator,
+-- GUID_EI its thermal plant, GUID_XML the file of its data.
+CREATE TABLE [InfoListaGeneratori] (
+  [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [GUID_EI] nvarchar(68),
+  [boolGenACS] bit,
+  [Categoria] int,
+  [NomeGeneratore] nvarchar(255),
+  [Priorita] int,
+  [boolAlternato] bit,
+  [GUID_XML] nvarchar(68),
+  [Stato] nvarchar(50),
+  [GUIDPDCRev] nvarchar(68),
+  [boolPDCRev] bit
+);
+
 CREATE TABLE [Materiali] (
   [idMateriale] INTEGER PRIMARY KEY AUTOINCREMENT,
   [Codice] nvarchar(255),
@@ -998,7 +1014,7 @@ CREATE TABLE [Dispersioni] (
   [idstruttura] int,
   [k] float,
   [idlocale] int,
-  [verso] int,
+  [verso] nvarchar(50),
   [Codice] nvarchar(255),
   [crono] int,
   [nome] nvarchar(255),
@@ -1008,11 +1024,11 @@ CREATE TABLE [Dispersioni] (
   [areadetratta] float,
   [idzona] int,
   [tipo] int,
-  [direzione] int,
+  [direzione] nvarchar(50),
   [apportosolare] int,
   [schermo] int,
   [fattoreesposizione] float,
-  [gruppo] int,
+  [gruppo] nvarchar(50),
   [indexMaggPonteTermico11300] int,
   [Btrg11300] float,
   [indexAmbienteConfinante11300] int,
@@ -1042,8 +1058,8 @@ CREATE TABLE [DispersioniNon] (
   [idzona] int,
   [tipostru] int,
   [idstruttura] int,
-  [verso] int,
-  [Direzione] int,
+  [verso] nvarchar(50),
+  [Direzione] nvarchar(50),
   [gamma] float,
   [GUIDDispersione] nvarchar(255),
   [beta] float,
@@ -1087,7 +1103,7 @@ CREATE TABLE [DispersioniNon] (
   [NonSostituibile] bit,
   [Codice] nvarchar(255),
   [Nome] nvarchar(255),
-  [gruppo] int,
+  [gruppo] nvarchar(50),
   [Nota] nvarchar(255),
   [Altezza1] float,
   [Altezza2] float,

@@ -83,7 +83,12 @@ Public Class FinestraTests
             d.ValidateChildren()
             Campo(d, "OK_Button").PerformClick()
             Assert.Equal(DialogResult.OK, d.DialogResult)
+            Console.WriteLine("verso dlg: [" & Campo(d, "cmbVerso").Text & "] parete.verso [" & parete.verso & "]")
             Esegui(tabella, "TabellaDispersioni_AggiungiModificaRiga", d, 0, True)
+            Dim g = Campo(tabella, "GridDispersioni")
+            For rr = 1 To CInt(g.RowCount)
+                Console.WriteLine("riga " & rr & ": [" & g(rr, 2).Text & "] [" & g(rr, 3).Text & "] [" & g(rr, 4).Text & "] [" & g(rr, 16).Text & "]")
+            Next
         End Using
         tabella.TabellaDispersioni_Salva(False)
         Return f
@@ -154,6 +159,17 @@ Public Class FinestraTests
         Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
         Esegui(f, "Recupero_CertificazioniCalcolate_2013", False)
 
+        Dim inv = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.mdRisultati11300").GetMethod("CalcolaInvolucro_Legge90").Invoke(Nothing, New Object() {ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Nothing, Nothing})
+        Dim zz = CType(inv, Object).ZoneRiscaldate_INV
+        Console.WriteLine("inv zone: " & zz.Count)
+        Dim rh = zz(0).outINV.risultatiH
+        Dim z0 = zz(0)
+        Console.WriteLine("gg zona: " & String.Join(";", CType(z0.outINV.ggMeseRiscaldamento, System.Collections.IEnumerable).Cast(Of Object)) & " gg prog " & String.Join(";", CType(ClGlobal.prog.ggMeseRiscaldamento, System.Collections.IEnumerable).Cast(Of Object)))
+        Console.WriteLine("disp: " & z0.collLocali(0).collDispersioni.Count & " verso [" & z0.collLocali(0).collDispersioni(0).Verso & "] U " & z0.collLocali(0).collDispersioni(0).U & " A " & z0.collLocali(0).collDispersioni(0).AreaNetta & " mr " & ClGlobal.prog.MeseRiscaldato(0) & " primo " & z0.outINV.primoGiornoH.ToString() & " ultimo " & z0.outINV.ultimoGiornoH.ToString())
+        Console.WriteLine("Te: " & String.Join(";", CType(z0.outINV.Temperatura_MediaMensile_Esterna_H, System.Collections.IEnumerable).Cast(Of Object)))
+        Console.WriteLine("dur: " & String.Join(";", CType(z0.outDURATE_2013.Durata_RISCALDAMENTO, System.Collections.IEnumerable).Cast(Of Object)))
+        Console.WriteLine("Hd: " & String.Join(";", CType(z0.outINV.Hd_Risc, System.Collections.IEnumerable).Cast(Of Object)) & " Ti " & z0.TempIntRiscaldamento & " locali " & z0.collLocali.Count)
+        Console.WriteLine("QHnd: " & String.Join(";", CType(rh.QH_nd, System.Collections.IEnumerable).Cast(Of Object)) & vbLf & "QHtr: " & String.Join(";", CType(rh.QH_tr, System.Collections.IEnumerable).Cast(Of Object)) & vbLf & "Qd: " & String.Join(";", CType(rh.Qd, System.Collections.IEnumerable).Cast(Of Object)))
         Dim unita = ClGlobal.edificio.UnitàImmobiliari.Single().GUID
         Dim problemi As New clGestioneProblematicheCalcolo
         problemi.CaricaDaXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False)
