@@ -58,7 +58,8 @@ Partial Public Class clDati
         Dim com As New Elementi.Comune
         ' The province acronym on the project's municipality is first turned into the province
         ' name, and that name is used to load the record from the SQL Server Compact database.
-        com.RetrieveFromDbSqlCE(Da_Sigla_A_NomeProvincia(progettoCorrente.istanzaComune.Provincia), Strumenti.Programma.Nome_db)
+        ' a province without its record in the archive keeps the municipality's own irradiation (not zeros)
+        If Not com.RetrieveFromDbSqlCE(Da_Sigla_A_NomeProvincia(progettoCorrente.istanzaComune.Provincia), Strumenti.Programma.Nome_db) Then Exit Sub
 
         For j As Int32 = 0 To 11
 

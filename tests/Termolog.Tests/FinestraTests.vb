@@ -83,12 +83,7 @@ Public Class FinestraTests
             d.ValidateChildren()
             Campo(d, "OK_Button").PerformClick()
             Assert.Equal(DialogResult.OK, d.DialogResult)
-            Console.WriteLine("verso dlg: [" & Campo(d, "cmbVerso").Text & "] parete.verso [" & parete.verso & "]")
             Esegui(tabella, "TabellaDispersioni_AggiungiModificaRiga", d, 0, True)
-            Dim g = Campo(tabella, "GridDispersioni")
-            For rr = 1 To CInt(g.RowCount)
-                Console.WriteLine("riga " & rr & ": [" & g(rr, 2).Text & "] [" & g(rr, 3).Text & "] [" & g(rr, 4).Text & "] [" & g(rr, 16).Text & "]")
-            Next
         End Using
         tabella.TabellaDispersioni_Salva(False)
         Return f
@@ -112,71 +107,62 @@ Public Class FinestraTests
     End Sub
 
     ' The UNI/TS 11300 calculation the calculation tab's button runs behind its demo check (Calcolo_2014_Legge90: reference
-    ' and actual building passes) on the project above, whose municipality (Roma, the new project's) the user has entered
-    ' in the archive with its monthly climate data (the municipality editor's save, Comune.WriteOnDBSqlCE) and the
-    ' general-data tab has copied into the report on saving.
-    <Fact> Sub Calcolo_11300_del_progetto_da_i_risultati()
-        Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
-        Directory.CreateDirectory(Path.GetDirectoryName(db))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
-        Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = "Roma", .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 1415, .TRif = 0, .Altezza = 20,
-            .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15), .N_GG_Riscaldamento = 166}
-        For m = 0 To 11
-            roma.Temperatura_MediaMensile_2013(m) = {8, 9, 11, 14, 18, 22, 25, 25, 22, 17, 13, 9}(m)
-            roma.Irradiazione_Diretta_H_2013(m) = {4, 5, 8, 11, 14, 16, 17, 15, 11, 7, 4, 3}(m)
-            roma.Irradiazione_Diffusa_H_2013(m) = {3, 4, 5, 6, 7, 7, 7, 6, 5, 4, 3, 2}(m)
-            roma.Pe_2013(m) = 900 + 50 * m
-            roma.DeltaTheta_2013(m) = 8
-        Next
-        Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
+    ' and actual building passes) on the project above, as an Italian user (regional settings it-IT) gets there: the
+    ' project's municipality (Roma, the new project's) entered in the archive with the monthly climate data the user
+    ' chooses (the municipality editor's save, Comune.WriteOnDBSqlCE), copied into the report as the general-data tab's
+    ' save does, and the zone heated by a hydronic plant with radiators and the archive's boiler (the heating tab's
+    ' "new plant" wizard). The envelope pass of the calculation then gives the zone's monthly needs: the wall's loss is
+    ' U 0.5 x 20 m2 x (20 - Te) x the month's hours, in the heating season only.
+    <Fact> Sub Calcolo_11300_del_progetto_da_i_fabbisogni()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+            Directory.CreateDirectory(Path.GetDirectoryName(db))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+            Dim te = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
+            Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = "Roma", .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
+                .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15)}
+            For m = 0 To 11
+                roma.Temperatura_MediaMensile_2013(m) = te(m)
+                roma.Irradiazione_Diretta_H_2013(m) = {4, 5, 8, 11, 14, 16, 17, 15, 11, 7, 4, 3}(m)
+                roma.Irradiazione_Diffusa_H_2013(m) = {3, 4, 5, 6, 7, 7, 7, 6, 5, 4, 3, 2}(m)
+                roma.Pe_2013(m) = 500 + 80 * m
+                roma.DeltaTheta_2013(m) = 8
+            Next
+            Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
 
-        Dim f = NuovoProgettoConParete(0)
-        TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
-        Using impianto As New Termolog.frmSI_NuovoConGeneratore
-            impianto.Show()
-            Campo(impianto, "chkRisc").Checked = True
-            Campo(impianto, "chkIdro").Checked = True
-            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-            Dim h = Campo(impianto, "ctrH")
-            Campo(h, "chkRAD_H").Checked = True
-            Console.WriteLine("gen: " & Campo(h, "cmbRisc_Idronico").Items.Count & " idx " & Campo(h, "cmbRisc_Idronico").SelectedIndex)
-            Console.WriteLine("pan: " & Campo(h, "PanelHAria").Enabled & " idro " & Campo(h, "chkIdronico").Checked & " SI " & ClGlobal.edificio.SistemiImpiantistici_H.Count)
-            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-            Console.WriteLine("dr: " & impianto.DialogResult.ToString())
-            Console.WriteLine("zr rami: " & Campo(h, "ZoneRiscaldate")(0).Ramificazioni_H.Count & " id " & Campo(h, "ZoneRiscaldate")(0).Id & " ft " & ClGlobal.folderTemp)
-            Console.WriteLine("za: " & If(Campo(h, "ZoneAttive_idronico") Is Nothing, "nothing", CStr(Campo(h, "ZoneAttive_idronico").Count)) & " zr " & If(Campo(h, "ZoneRiscaldate") Is Nothing, "nothing", CStr(Campo(h, "ZoneRiscaldate").Count)) & " rad " & Campo(h, "chkRAD_H").Checked)
-        End Using
-        Dim zr As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
-        zr.readFromDB(Nothing, ClGlobal.prog.IstanzaProprieta.gb_Zone(1).id, True, True)
-        zr.Recupera_Ramificazioni_2013()
-        Console.WriteLine("rami: " & zr.Get_Ramificazioni_H_Attive().Count & " SI " & ClGlobal.edificio.SistemiImpiantistici_H.Count)
-        If zr.Ramificazioni_H IsNot Nothing Then Console.WriteLine("rami tutte: " & zr.Ramificazioni_H.Count & " " & String.Join(",", ClGlobal.edificio.SistemiImpiantistici_H.Cast(Of Object).Select(Function(x) x.Nome & "/" & x.GUID)))
-        For Each r In If(zr.Ramificazioni_H, New cl_Collezione_Ramificazioni_H)
-            Console.WriteLine("ram " & r.Stato & " " & r.boolAttiva_2013 & " " & r.GUID_SI)
-        Next
-        Esegui(f, "Controlli_Istanzia_RISULTATI", True)
-        Dim risultati = Campo(f, "CtrHOME_Risultati1")
-        Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
-        Esegui(f, "Recupero_CertificazioniCalcolate_2013", False)
+            Dim f = NuovoProgettoConParete(0)
+            TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
+            Using impianto As New Termolog.frmSI_NuovoConGeneratore
+                impianto.Show()
+                Campo(impianto, "chkRisc").Checked = True
+                Campo(impianto, "chkIdro").Checked = True
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+                Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(DialogResult.OK, impianto.DialogResult)
+            End Using
+            Esegui(f, "Controlli_Istanzia_RISULTATI", True)
+            Dim risultati = Campo(f, "CtrHOME_Risultati1")
+            Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
 
-        Dim inv = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.mdRisultati11300").GetMethod("CalcolaInvolucro_Legge90").Invoke(Nothing, New Object() {ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Nothing, Nothing})
-        Dim zz = CType(inv, Object).ZoneRiscaldate_INV
-        Console.WriteLine("inv zone: " & zz.Count)
-        Dim rh = zz(0).outINV.risultatiH
-        Dim z0 = zz(0)
-        Console.WriteLine("gg zona: " & String.Join(";", CType(z0.outINV.ggMeseRiscaldamento, System.Collections.IEnumerable).Cast(Of Object)) & " gg prog " & String.Join(";", CType(ClGlobal.prog.ggMeseRiscaldamento, System.Collections.IEnumerable).Cast(Of Object)))
-        Console.WriteLine("disp: " & z0.collLocali(0).collDispersioni.Count & " verso [" & z0.collLocali(0).collDispersioni(0).Verso & "] U " & z0.collLocali(0).collDispersioni(0).U & " A " & z0.collLocali(0).collDispersioni(0).AreaNetta & " mr " & ClGlobal.prog.MeseRiscaldato(0) & " primo " & z0.outINV.primoGiornoH.ToString() & " ultimo " & z0.outINV.ultimoGiornoH.ToString())
-        Console.WriteLine("Te: " & String.Join(";", CType(z0.outINV.Temperatura_MediaMensile_Esterna_H, System.Collections.IEnumerable).Cast(Of Object)))
-        Console.WriteLine("dur: " & String.Join(";", CType(z0.outDURATE_2013.Durata_RISCALDAMENTO, System.Collections.IEnumerable).Cast(Of Object)))
-        Console.WriteLine("Hd: " & String.Join(";", CType(z0.outINV.Hd_Risc, System.Collections.IEnumerable).Cast(Of Object)) & " Ti " & z0.TempIntRiscaldamento & " locali " & z0.collLocali.Count)
-        Console.WriteLine("QHnd: " & String.Join(";", CType(rh.QH_nd, System.Collections.IEnumerable).Cast(Of Object)) & vbLf & "QHtr: " & String.Join(";", CType(rh.QH_tr, System.Collections.IEnumerable).Cast(Of Object)) & vbLf & "Qd: " & String.Join(";", CType(rh.Qd, System.Collections.IEnumerable).Cast(Of Object)))
-        Dim unita = ClGlobal.edificio.UnitàImmobiliari.Single().GUID
-        Dim problemi As New clGestioneProblematicheCalcolo
-        problemi.CaricaDaXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False)
-        Dim testi = problemi.Cast(Of clErrore).Select(Function(e) e.Descrizione).ToList()
-        Console.WriteLine(String.Join(vbLf, testi))
-        Console.WriteLine(ClGlobal.folderTemp)
-        Console.WriteLine(String.Join(vbLf, ClGlobal.prog.Comune_Temperatura_MediaMensile_CALCOLO))
+            Assert.Equal(te, ClGlobal.prog.Comune_Temperatura_MediaMensile_CALCOLO)
+            Dim problemi As New clGestioneProblematicheCalcolo
+            problemi.CaricaDaXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False)
+            Dim testi = problemi.Cast(Of clErrore).Select(Function(e) e.Descrizione).ToList()
+            Assert.DoesNotContain(testi, Function(e) e.StartsWith("Mancano i dati climatici") OrElse e.StartsWith("Manca l´impianto di riscaldamento"))
+
+            Dim involucro = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.mdRisultati11300").GetMethod("CalcolaInvolucro_Legge90").Invoke(Nothing, New Object() {ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Nothing, Nothing})
+            Dim zona = CType(Campo(involucro, "ZoneRiscaldate_INV"), Edificio.clCollezione_ZoneRiscaldate).Single()
+            Dim h = zona.outINV.risultatiH
+            Assert.Equal(0.5 * 20 * (20 - te(0)) * 31 * 24 * 3600 / 1000000.0, h.Qd(0), 2)
+            Assert.Equal(h.Qd(1), h.QH_tr(1), 2)
+            Assert.True(h.QH_nd(0) > h.QH_nd(2) AndAlso h.QH_nd(2) > 0)
+            Assert.Equal(0.0F, h.QH_nd(6))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
     End Sub
 
 End Class
