@@ -69,7 +69,38 @@ CREATE TABLE [Comune] (
   [RicavatoDa] nvarchar(255),
   [provincia] nvarchar(100),
   [TMax_2009] float,
-  [DeltaTMax_2009] float
+  [DeltaTMax_2009] float,
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint,
+  [Preferito] bit, [note] ntext, [Immagine] image
+);
+
+-- The project's municipality's monthly climate data, as in archiviogenerale.sql (frm_Comune and
+-- CopiaComune_DaArchivioaRelazione write them here, the calculation reads them).
+CREATE TABLE [Comune_T_Irrad_2013] (
+  [IDComuneTIrrad] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDComune] int,
+  [mese] tinyint,
+  [temperatura] numeric(18,4),
+  [irrad_dir_orizz] numeric(18,4),
+  [irrad_dif_oriz] numeric(18,4),
+  [Pa] numeric(18,4),
+  [DeltaTheta] numeric(18,4)
+);
+
+-- The generators of the report's plants (clGeneratore_DB, clCollezioneGeneratore_DB): one row per generator,
+-- GUID_EI its thermal plant, GUID_XML the file of its data.
+CREATE TABLE [InfoListaGeneratori] (
+  [ID] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [GUID_EI] nvarchar(68),
+  [boolGenACS] bit,
+  [Categoria] int,
+  [NomeGeneratore] nvarchar(255),
+  [Priorita] int,
+  [boolAlternato] bit,
+  [GUID_XML] nvarchar(68),
+  [Stato] nvarchar(50),
+  [GUIDPDCRev] nvarchar(68),
+  [boolPDCRev] bit
 );
 
 CREATE TABLE [Materiali] (
@@ -985,7 +1016,7 @@ CREATE TABLE [Dispersioni] (
   [idstruttura] int,
   [k] float,
   [idlocale] int,
-  [verso] nvarchar(255),
+  [verso] nvarchar(50),
   [Codice] nvarchar(255),
   [crono] int,
   [nome] nvarchar(255),
@@ -995,11 +1026,11 @@ CREATE TABLE [Dispersioni] (
   [areadetratta] float,
   [idzona] int,
   [tipo] int,
-  [direzione] int,
+  [direzione] nvarchar(50),
   [apportosolare] int,
   [schermo] int,
   [fattoreesposizione] float,
-  [gruppo] int,
+  [gruppo] nvarchar(50),
   [indexMaggPonteTermico11300] int,
   [Btrg11300] float,
   [indexAmbienteConfinante11300] int,
@@ -1045,8 +1076,8 @@ CREATE TABLE [DispersioniNon] (
   [idzona] int,
   [tipostru] int,
   [idstruttura] int,
-  [verso] nvarchar(255),
-  [Direzione] int,
+  [verso] nvarchar(50),
+  [Direzione] nvarchar(50),
   [gamma] float,
   [GUIDDispersione] nvarchar(255),
   [beta] float,
@@ -1090,7 +1121,7 @@ CREATE TABLE [DispersioniNon] (
   [NonSostituibile] bit,
   [Codice] nvarchar(255),
   [Nome] nvarchar(255),
-  [gruppo] int,
+  [gruppo] nvarchar(50),
   [Nota] nvarchar(255),
   [Altezza1] float,
   [Altezza2] float,

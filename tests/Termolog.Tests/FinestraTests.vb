@@ -34,7 +34,8 @@ Public Class FinestraTests
         CType(pannello.GetType().GetField("AggiornaEvent", Tutti).GetValue(pannello), [Delegate]).DynamicInvoke()
     End Sub
 
-    ' Started as "Termolog.exe *.relx": the temp folder the start picks, a new report from the shipped empty one; then
+    ' Started as "Termolog.exe *.relx": the temp folder the start picks, a new report from the shipped empty one (brought
+    ' up to date as the start's AggiornaArchivi does); then
     ' through the window a heated zone (Zone tab's "new zone"), a room in it ("new room"), a precalculated wall of the
     ' report (the Structures tab's wall, saved by its window behind the demo check) and the wall put in the room from
     ' the envelope table (the insert-structure dialog's OK, then the row the table adds and its save).
@@ -42,6 +43,7 @@ Public Class FinestraTests
         Dim vuota = Programma.Nome_dbRelazioneVuota
         Directory.CreateDirectory(Path.GetDirectoryName(vuota))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
+        AggiornaDB.AggiornaRelazioneSDF(vuota)
         Dim f As New Termolog.frmTermolog
         Dim t = Programma.GetTempFolder
         GetType(Termolog.frmTermolog).GetField("FolderTemp", Tutti).SetValue(f, t)
@@ -105,25 +107,62 @@ Public Class FinestraTests
     End Sub
 
     ' The UNI/TS 11300 calculation the calculation tab's button runs behind its demo check (Calcolo_2014_Legge90: reference
-    ' and actual building passes), on the project above. The archive ships no municipality climate data and the new
-    ' project's zone has no heating plant of its own, so no energy figure comes out: the passes write the unit's outputs
-    ' and the calculation's problem list says what is missing.
-    <Fact> Sub Calcolo_11300_del_progetto_elenca_cio_che_manca()
-        Dim f = NuovoProgettoConParete(0)
-        Esegui(f, "Controlli_Istanzia_RISULTATI", True)
-        Dim risultati = Campo(f, "CtrHOME_Risultati1")
-        Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
-        Esegui(f, "Recupero_CertificazioniCalcolate_2013", False)
+    ' and actual building passes) on the project above, as an Italian user (regional settings it-IT) gets there: the
+    ' project's municipality (Roma, the new project's) entered in the archive with the monthly climate data the user
+    ' chooses (the municipality editor's save, Comune.WriteOnDBSqlCE), copied into the report as the general-data tab's
+    ' save does, and the zone heated by a hydronic plant with radiators and the archive's boiler (the heating tab's
+    ' "new plant" wizard). The envelope pass of the calculation then gives the zone's monthly needs: the wall's loss is
+    ' U 0.5 x 20 m2 x (20 - Te) x the month's hours, in the heating season only.
+    <Fact> Sub Calcolo_11300_del_progetto_da_i_fabbisogni()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+            Directory.CreateDirectory(Path.GetDirectoryName(db))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+            Dim te = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
+            Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = "Roma", .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
+                .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15)}
+            For m = 0 To 11
+                roma.Temperatura_MediaMensile_2013(m) = te(m)
+                roma.Irradiazione_Diretta_H_2013(m) = {4, 5, 8, 11, 14, 16, 17, 15, 11, 7, 4, 3}(m)
+                roma.Irradiazione_Diffusa_H_2013(m) = {3, 4, 5, 6, 7, 7, 7, 6, 5, 4, 3, 2}(m)
+                roma.Pe_2013(m) = 500 + 80 * m
+                roma.DeltaTheta_2013(m) = 8
+            Next
+            Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
 
-        Dim unita = ClGlobal.edificio.UnitàImmobiliari.Single().GUID
-        Assert.Equal({unita}, CType(Campo(f, "lista_CertificazioniCalcolate_2016"), List(Of String)).ToArray())
-        Assert.True(File.Exists(Path.Combine(ClGlobal.folderTemp, "Certificazione_OUTPUT_1_" & unita & ".xml")))
-        Dim problemi As New clGestioneProblematicheCalcolo
-        problemi.CaricaDaXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False)
-        Assert.True(problemi.HaErroriGraviDiCalcolo())
-        Dim testi = problemi.Cast(Of clErrore).Select(Function(e) e.Descrizione).ToList()
-        Assert.Contains(testi, Function(e) e.StartsWith("Mancano i dati climatici") AndAlso e.Contains("Roma"))
-        Assert.Contains(testi, Function(e) e.StartsWith("Manca l´impianto di riscaldamento collegato alla zona 'Alloggio'"))
+            Dim f = NuovoProgettoConParete(0)
+            TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
+            Using impianto As New Termolog.frmSI_NuovoConGeneratore
+                impianto.Show()
+                Campo(impianto, "chkRisc").Checked = True
+                Campo(impianto, "chkIdro").Checked = True
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+                Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(DialogResult.OK, impianto.DialogResult)
+            End Using
+            Esegui(f, "Controlli_Istanzia_RISULTATI", True)
+            Dim risultati = Campo(f, "CtrHOME_Risultati1")
+            Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
+
+            Assert.Equal(te, ClGlobal.prog.Comune_Temperatura_MediaMensile_CALCOLO)
+            Dim problemi As New clGestioneProblematicheCalcolo
+            problemi.CaricaDaXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False)
+            Dim testi = problemi.Cast(Of clErrore).Select(Function(e) e.Descrizione).ToList()
+            Assert.DoesNotContain(testi, Function(e) e.StartsWith("Mancano i dati climatici") OrElse e.StartsWith("Manca l´impianto di riscaldamento"))
+
+            Dim involucro = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.mdRisultati11300").GetMethod("CalcolaInvolucro_Legge90").Invoke(Nothing, New Object() {ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Nothing, Nothing})
+            Dim zona = CType(Campo(involucro, "ZoneRiscaldate_INV"), Edificio.clCollezione_ZoneRiscaldate).Single()
+            Dim h = zona.outINV.risultatiH
+            Assert.Equal(0.5 * 20 * (20 - te(0)) * 31 * 24 * 3600 / 1000000.0, h.Qd(0), 2)
+            Assert.Equal(h.Qd(1), h.QH_tr(1), 2)
+            Assert.True(h.QH_nd(0) > h.QH_nd(2) AndAlso h.QH_nd(2) > 0)
+            Assert.Equal(0.0F, h.QH_nd(6))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
     End Sub
 
 End Class
