@@ -108,7 +108,7 @@ Public Class FinestraTests
 
     ' The UNI/TS 11300 calculation the calculation tab's button runs behind its demo check (Calcolo_2014_Legge90: reference
     ' and actual building passes) on the project above, as an Italian user (regional settings it-IT) gets there: the
-    ' project's municipality (Roma, the new project's) entered in the archive with the monthly climate data the user
+    ' new project's municipality (from the user's options) entered in the archive with the monthly climate data the user
     ' chooses (the municipality editor's save, Comune.WriteOnDBSqlCE), copied into the report as the general-data tab's
     ' save does, and the zone heated by a hydronic plant with radiators and the archive's boiler (the heating tab's
     ' "new plant" wizard). The envelope pass of the calculation then gives the zone's monthly needs: the wall's loss is
@@ -120,8 +120,9 @@ Public Class FinestraTests
             Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
             Directory.CreateDirectory(Path.GetDirectoryName(db))
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+            Dim f = NuovoProgettoConParete(0)
             Dim te = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
-            Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = "Roma", .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
+            Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = ClGlobal.prog.Comune, .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
                 .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15)}
             For m = 0 To 11
                 roma.Temperatura_MediaMensile_2013(m) = te(m)
@@ -131,8 +132,6 @@ Public Class FinestraTests
                 roma.DeltaTheta_2013(m) = 8
             Next
             Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
-
-            Dim f = NuovoProgettoConParete(0)
             TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
             Using impianto As New Termolog.frmSI_NuovoConGeneratore
                 impianto.Show()
@@ -163,6 +162,27 @@ Public Class FinestraTests
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try
+    End Sub
+
+    ' The application menu's save of the project made through the window (its file named as the save dialog names it),
+    ' then the file opened again in a new window as the start opens a project given to it: the zone, its room and the
+    ' wall in the room come back.
+    <Fact> Sub Salva_e_riapri_il_progetto_dalla_finestra()
+        Dim f = NuovoProgettoConParete(0)
+        Dim file = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "salva_" & Guid.NewGuid.ToString("N"))).FullName, "Casa.RelX")
+        Programma.PathRelXCorrente = file
+        Assert.True(f.IO_Salva())
+
+        Dim g As New Termolog.frmTermolog
+        GetType(Termolog.frmTermolog).GetField("FolderTemp", Tutti).SetValue(g, Programma.GetTempFolder)
+        Dim prima = ClGlobal.prog
+        g.IO_ApriRelazione(file)
+        Assert.NotSame(prima, ClGlobal.prog)
+        Dim zone = ClGlobal.prog.IstanzaProprieta
+        Assert.Equal({"Alloggio", "Soggiorno"}, {zone.gb_Zone(1).Nome, zone.gb_Zone(1).Locali_Nomi(1)})
+        Dim letta As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
+        letta.readFromDB(Nothing, zone.gb_Zone(1).id, True, True)
+        Assert.Equal(20.0, CDbl(letta.collLocali.Single().collDispersioni.Single().AreaNetta), 3)
     End Sub
 
 End Class
