@@ -179,11 +179,11 @@ Public Class CtrStampaAutomatica
             PanelCheckBox.Visible = False
         Else
             datigenerali = Nothing
-            If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti Then
+            If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti Then
                 Dim expath As String = String.Empty
 
                 Select Case cosastampo
-                    Case Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN
+                    Case Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE
                         ' Dir returns the first matching file name, or "" when none exists. Only
                         ' the empty case triggers computing data from the project.
                         expath = Dir(Archivi.ClGlobal.folderTemp & "\" & "StampaAutomatica_*.xml")
@@ -256,7 +256,7 @@ Public Class CtrStampaAutomatica
             End If
             If (Not progrTermolog Is Nothing) Then progrTermolog.Increment(1)
 
-            If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti Then
+            If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt Or cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.Adempimenti Then
                 If (Not progrTermolog Is Nothing) Then progrTermolog.Increment(1)
                 ' Starts empty so that pages for these types still get a dictionary when no
                 ' project data are computed.
@@ -330,7 +330,7 @@ Public Class CtrStampaAutomatica
         Me.ctrAllegatiRelazione = New ctrAllegatiRelazione()
 
         ' The pipe insulation options apply only to RelazioneEN.
-        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN Then
+        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
             Me.ctrAllegatiRelazione.chkRelEn_Isolamento.Enabled = False
             Me.ctrAllegatiRelazione.chkRelEn_Isolamento.Visible = False
             Me.ctrAllegatiRelazione.chkRelEn_IsolamentoMostraVerificaU.Enabled = False
@@ -637,7 +637,7 @@ Public Class CtrStampaAutomatica
         Dim caricaxml As Boolean
 
         'questa condizione effettivamente mi permette di entrare sempre nel secondo if() soprattutto per le stampe diverse da stampa relazione legge 10 di diagnosi 
-        If (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaAutomatica_" & bonificaNomeXML(nomeUI) & ".xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaModello2_15459.xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaDiagnosi.xml"))) Then
+        If (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaAutomatica_" & bonificaNomeXML(nomeUI) & ".xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaModello2_15459.xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaDiagnosi.xml"))) Then
             caricaxml = True
         Else
             caricaxml = False
@@ -1092,7 +1092,7 @@ Public Class CtrStampaAutomatica
         Dim caricaxml As Boolean
 
 
-        If (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneEN AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaAutomatica_" & bonificaNomeXML(nomeUI) & ".xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaModello2_15459.xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaDiagnosi.xml"))) Then
+        If (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaAutomatica_" & bonificaNomeXML(nomeUI) & ".xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENREAL AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaModello2_15459.xml"))) OrElse (cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RelazioneENAlt AndAlso System.IO.File.Exists(IO.Path.Combine(Archivi.ClGlobal.folderTemp, "StampaDiagnosi.xml"))) Then
             caricaxml = True
         Else
             caricaxml = False

@@ -335,7 +335,7 @@ Partial Public Class FrmStampaAutomatica
         On Error Resume Next
         Select Case prog.Decreto
             ' These five decrees share the national templates.
-            Case eDECRETO.Decreto_Asseverazione_EcoBonus, eDECRETO.Decreto_Requisiti_FER, eDECRETO.Decreto_Attuativo, eDECRETO.Decreto_SuperBonus_office, eDECRETO.Decreto_SuperBonus_house
+            Case eDECRETO.Decreto_Asseverazione_EcoBonus, eDECRETO.Decreto_Requisiti_FER, eDECRETO.Legge90_NORMATIVA_NAEVLARIX, eDECRETO.Decreto_SuperBonus_office, eDECRETO.Decreto_SuperBonus_house
                 Select Case prog.TipoIntervento_Legge90
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema1_Naevlarix.txt")

@@ -27,7 +27,7 @@ Partial Public Class FrmStampaAutomatica
 
         ' Auto_Condominio and Archiviocss expect nomeFileoutput to be set already and show no
         ' dialog. Every other kind asks for a path, and canceling leaves the form open.
-        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
+        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO Then
             Using FD As New SaveFileDialog
                 FD.Title = My.Resources.Seleziona_il_percorso_per_salv
                 ' This is the default name for any kind not overridden below, including both
@@ -91,7 +91,7 @@ Partial Public Class FrmStampaAutomatica
         Dim ListaDiCheckbox As List(Of Boolean) = CtrStampaAutomatica1.CapitoliSelezionati
         ' For Archiviocss the progress maximum is the number of checked chapters. StampaTutto
         ' builds the whole report and returns the file name that is appended.
-        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
+        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO Then
             pg.Maximum = 0
             For indexChk As Int16 = 0 To ListaDiCheckbox.Count - 1
                 If ListaDiCheckbox(indexChk) = True Then
@@ -119,7 +119,7 @@ Partial Public Class FrmStampaAutomatica
                 Case Archivi.ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE
                     lbl.Text = My.Resources.Stampa_asseverazione
                     pg.Maximum = 70
-                Case Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE
+                Case Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE
                     forzaStampaSync = True
                     ' The 6 fixed steps are the increments at the dictionary loads, the building
                     ' output, the attachment update and the branch start, plus one step per unit.
@@ -534,7 +534,7 @@ Partial Public Class FrmStampaAutomatica
 
         ' Statistics are logged only for Auto_Condominio. Projects that are not SuperBonus use the
         ' designer code with isSuperBonus False.
-        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE _
+        If cosastampo = Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE _
         Then
             Dim nr_statistica As TERMOLOG.Strumenti.Statistica.E_STATISTICA
             Dim isSuperBonus As Boolean = False
@@ -556,8 +556,8 @@ Partial Public Class FrmStampaAutomatica
 
         If nr_allegati > 0 Then
             Select Case cosastampo
-                Case Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE,
-                     Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE,
+                Case Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE,
+                     Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO,
                      Archivi.ClGlobal.E_COSA_STAMPO.ADEMPIMENTI
                     lbl.Text = My.Resources.Stampa_allegati_relazione
                 Case Archivi.ClGlobal.E_COSA_STAMPO.ASSEVERAZIONE,
@@ -639,8 +639,8 @@ Partial Public Class FrmStampaAutomatica
         pg.Value = pg.Maximum
         Cursor = Cursors.Default
         ' The open prompt is shown only for the kinds that asked for a path.
-        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.CONTABILIZZAZIONE _
-        AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE Then
+        If cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE _
+        AndAlso cosastampo <> Archivi.ClGlobal.E_COSA_STAMPO.RELAZIONE_MODELLO Then
             If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                 Process.Start(nomeFileoutput)
             End If
