@@ -749,3 +749,43 @@ CREATE TABLE [AlboCertificatori] (
 -- the two study titles that 008's archive upgrade (AggiornaDB.AggiornamentoDBsqlce_v212, "Titoli di studio per CENED") adds
 INSERT INTO [TitoloStudio] ([Titolo]) VALUES ('Diploma di tecnico superiore - Area efficienza energetica');
 INSERT INTO [TitoloStudio] ([Titolo]) VALUES ('Laurea magistrale in scienze e tecnologie della chimica industriale');
+
+-- Fuels: Combustibili with the columns that 008's clCombustibile (readDataFromRecord, writeOnDB / saveDataOnRecord)
+-- and clCollezioneCombustibili (its SELECTs, clHelperDBSqlCE.Elimina's [id]) name against it. No rows: a fuel is
+-- entered through the fuel archive editor (frm_Combustibili).
+CREATE TABLE [Combustibili] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [nome] nvarchar(255),
+  [Categoria] int,
+  [UM] nvarchar(255),
+  [TassoCosto] float,
+  [PotereCalorifico] float,
+  [PotereCalorificoSup] float,
+  [Costo] float,
+  [UM_PotereCalorifico] nvarchar(255),
+  [MH20_st] float,
+  [UM_MH20_st] nvarchar(255),
+  [Vair_st] float,
+  [Vfl_st_dry] float,
+  [CO2] float,
+  [UM_CO2] nvarchar(255),
+  [Modificabile] bit,
+  [CombustibileFossile] bit,
+  [Biomassa] bit,
+  [PompaCalore_Compressione] bit,
+  [PompaCalore_Assorbimento] bit,
+  [Cogenerazione] bit,
+  [Teleriscaldamento] bit,
+  [EnergiaElettrica] bit,
+  [DataModifica] datetime,
+  [note] nvarchar(255),
+  [codice] nvarchar(255),
+  [GUID] nvarchar(255),
+  [Visibile] bit,
+  [Programma] nvarchar(255),
+  [Autore] nvarchar(255),
+  [RicavatoDa] nvarchar(255),
+  [Bloccato] bit,
+  [Cloud] bit,
+  [sync] bit
+);

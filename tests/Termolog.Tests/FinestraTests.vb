@@ -34,6 +34,13 @@ Public Class FinestraTests
         CType(pannello.GetType().GetField("AggiornaEvent", Tutti).GetValue(pannello), [Delegate]).DynamicInvoke()
     End Sub
 
+    ' The main window as the program starts it (My.Forms' default instance, the application's MainForm), the one its
+    ' panels reach by the form's name.
+    Private Shared Function FinestraPrincipale() As Termolog.frmTermolog
+        Dim forms = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Return CType(Campo(forms, "frmTermolog"), Termolog.frmTermolog)
+    End Function
+
     ' Started as "Termolog.exe *.relx": the temp folder the start picks, a new report from the shipped empty one (brought
     ' up to date as the start's AggiornaArchivi does); then
     ' through the window a heated zone (Zone tab's "new zone"), a room in it ("new room"), a precalculated wall of the
@@ -44,7 +51,7 @@ Public Class FinestraTests
         Directory.CreateDirectory(Path.GetDirectoryName(vuota))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
         AggiornaDB.AggiornaRelazioneSDF(vuota)
-        Dim f As New Termolog.frmTermolog
+        Dim f = FinestraPrincipale()
         Dim t = Programma.GetTempFolder
         GetType(Termolog.frmTermolog).GetField("FolderTemp", Tutti).SetValue(f, t)
         Dim tabella = Campo(f, "CtrDispersioni1")
@@ -112,7 +119,9 @@ Public Class FinestraTests
     ' chooses (the municipality editor's save, Comune.WriteOnDBSqlCE), copied into the report as the general-data tab's
     ' save does, and the zone heated by a hydronic plant with radiators and the archive's boiler (the heating tab's
     ' "new plant" wizard). The envelope pass of the calculation then gives the zone's monthly needs: the wall's loss is
-    ' U 0.5 x 20 m2 x (20 - Te) x the month's hours, in the heating season only.
+    ' U 0.5 x 20 m2 x (20 - Te) x the month's hours, in the heating season only. With S/V automatic (the general-data
+    ' panel's box) and the boiler's fuel in the archive (the fuel editor's save), the unit's certificate takes its area
+    ' and volume from its zone and no S/V or fuel problem is left.
     <Fact> Sub Calcolo_11300_del_progetto_da_i_fabbisogni()
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
@@ -121,6 +130,8 @@ Public Class FinestraTests
             Directory.CreateDirectory(Path.GetDirectoryName(db))
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
             Dim f = NuovoProgettoConParete(0)
+            ' S/V from the envelope: the general-data panel's automatic box, ticked.
+            Campo(Campo(f, "ctrHOME_datiGenerali1"), "chkS_Automatico").Checked = True
             Dim te = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
             Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = ClGlobal.prog.Comune, .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
                 .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15)}
@@ -133,6 +144,15 @@ Public Class FinestraTests
             Next
             Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
             TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
+            ' The boiler's fuel entered in the fuel archive by its editor's save (behind the editor's demo check).
+            Using comb As New frm_Combustibili(0, ClGlobal.prog)
+                Campo(comb, "txtNome").Text = "Metano"
+                Campo(comb, "cmbCategoria").SelectedIndex = 0
+                Campo(comb, "cmbUMPotereCalorificoInf").SelectedIndex = 0
+                Campo(comb, "txtPotereCalorificoInf").Text = "9,5"
+                Campo(comb, "chkGeneratoreGas_CombustibileFossile").Checked = True
+                Assert.True(CBool(Esegui(comb, "Registra")))
+            End Using
             Using impianto As New Termolog.frmSI_NuovoConGeneratore
                 impianto.Show()
                 Campo(impianto, "chkRisc").Checked = True
@@ -159,6 +179,15 @@ Public Class FinestraTests
             Assert.Equal(h.Qd(1), h.QH_tr(1), 2)
             Assert.True(h.QH_nd(0) > h.QH_nd(2) AndAlso h.QH_nd(2) > 0)
             Assert.Equal(0.0F, h.QH_nd(6))
+
+            ' The unit's certificate: its area and volume from its zone (S/V automatic), no problem of S/V or fuel.
+            Dim oCosa As ClGlobal.E_COSA_CALCOLO
+            ClGlobal.OutputXML_IMPIANTO_ParametriDefault(oCosa)
+            Dim cert As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, False, False, "", oCosa, False)
+            cert.CaricaDaXML()
+            Assert.Equal({80.0, 300.0, 20.0}, {cert.SNetta_H, cert.VLordo_H, cert.SLordaDisperdente})
+            Assert.True(cert.Qhnd > 0)
+            Assert.DoesNotContain(testi, Function(e) e.StartsWith("Hai impostato il calcolo S/V su manuale") OrElse e.Contains("non è stato trovato in archiv"))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try
@@ -171,6 +200,13 @@ Public Class FinestraTests
         Dim f = NuovoProgettoConParete(0)
         Dim file = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "salva_" & Guid.NewGuid.ToString("N"))).FullName, "Casa.RelX")
         Programma.PathRelXCorrente = file
+        ' The save takes the general data as the panel holds them: the project's municipality (entered in the archive)
+        ' and the kind of work chosen.
+        Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Assert.True(New TERMOLOG.Archivi.Elementi.Comune With {.Nome = ClGlobal.prog.Comune, .Nazione = "Italia"}.WriteOnDBSqlCE(Programma.Nome_db))
+        Campo(Campo(f, "ctrHOME_datiGenerali1"), "cmbIntervento").ComboBox.SelectedIndex = 0
         Assert.True(f.IO_Salva())
 
         Dim g As New Termolog.frmTermolog
