@@ -97,5 +97,18 @@ Namespace DevComponents.DotNetBar
         ' The text's direction and, when vertical, whether it reads bottom to top (kept as set; drawn horizontally).
         Public Property TextOrientation As eOrientation
         Public Property VerticalTextTopUp As Boolean = True
+
+        ' A text in DotNetBar markup (<b>, <br/>, <font ...>, <a ...>) is shown as its words, as markup reads: <br/> breaks the line, the text's own line ends are spaces, tags are left out.
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            If Not If(Text, "").Contains("<") Then
+                MyBase.OnPaint(e)
+                Exit Sub
+            End If
+            Dim testo = System.Text.RegularExpressions.Regex.Replace(Text.Replace(vbCr, "").Replace(vbLf, " "), "<br\s*/?>", vbLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            testo = System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", ""))
+            e.Graphics.Clear(BackColor)
+            System.Windows.Forms.TextRenderer.DrawText(e.Graphics, testo, Font, ClientRectangle, ForeColor,
+                System.Windows.Forms.TextFormatFlags.WordBreak Or If(TextAlign = System.Drawing.ContentAlignment.MiddleCenter, System.Windows.Forms.TextFormatFlags.HorizontalCenter, System.Windows.Forms.TextFormatFlags.Left))
+        End Sub
     End Class
 End Namespace
