@@ -33,7 +33,7 @@ Partial Public Class ctrZONA_Emissione_2013
             FIdes = cl11300_2017.Epix5_Recupera_FIhl_ProgettoInvernale_2013(ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, Edificio, progettoCorrente, folderTemp)
 
         Else
-            Dim cINVOLUCRO As clInvolucro = mdRisultati11300.CalcolaInvolucro(ID_ZR.ToString(), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, Edificio, progettoCorrente, folderTemp)
+            Dim cINVOLUCRO As clInvolucro = mdRisultati11300.CalcolaInvolucro(progettoCorrente.IstanzaProprieta.GetGUIDZona(ID_ZR), E_QUANTO_CALCOLO.Una_Zona_Riscaldata, Edificio, progettoCorrente, folderTemp)
             FIdes = clInvolucro.Calcola_PotenzaDiPicco_Certificatori_DaCalcolo_INVOLUCRO(progettoCorrente, cINVOLUCRO.ZoneRiscaldate_INV, Nothing)
             cINVOLUCRO = Nothing
         End If

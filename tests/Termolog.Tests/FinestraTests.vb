@@ -121,7 +121,9 @@ Public Class FinestraTests
     ' "new plant" wizard). The envelope pass of the calculation then gives the zone's monthly needs: the wall's loss is
     ' U 0.5 x 20 m2 x (20 - Te) x the month's hours, in the heating season only. With S/V automatic (the general-data
     ' panel's box) and the boiler's fuel in the archive (the fuel editor's save), the unit's certificate takes its area
-    ' and volume from its zone and no S/V or fuel problem is left.
+    ' and volume from its zone and no S/V or fuel problem is left. With the wizard's hot water combined with the boiler, the
+    ' default heating system deleted with its generator-less generation system, and the radiators' power the zone's
+    ' design power (its only branch), the plant pass finds no problem at all.
     <Fact> Sub Calcolo_11300_del_progetto_da_i_fabbisogni()
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
@@ -157,11 +159,19 @@ Public Class FinestraTests
                 impianto.Show()
                 Campo(impianto, "chkRisc").Checked = True
                 Campo(impianto, "chkIdro").Checked = True
+                Campo(impianto, "chkACS").Checked = True
                 Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
                 Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
                 Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+                Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
                 Assert.Equal(DialogResult.OK, impianto.DialogResult)
             End Using
+            ' The new building's default heating system deleted on the heating tab, confirmed with its generation system.
+            Dim predefinito = ClGlobal.edificio.SistemiImpiantistici_H(0), ct = ""
+            predefinito.Utilizzato_Da_Qualche_CT(ClGlobal.edificio, ct)
+            Esegui(f, "SI_EliminaCentrali", ct)
+            Esegui(f, "SI_Elimina", predefinito.GUID, clDati.E_SINGOLO_SERVIZIO.H)
             Esegui(f, "Controlli_Istanzia_RISULTATI", True)
             Dim risultati = Campo(f, "CtrHOME_Risultati1")
             Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
@@ -180,14 +190,14 @@ Public Class FinestraTests
             Assert.True(h.QH_nd(0) > h.QH_nd(2) AndAlso h.QH_nd(2) > 0)
             Assert.Equal(0.0F, h.QH_nd(6))
 
-            ' The unit's certificate: its area and volume from its zone (S/V automatic), no problem of S/V or fuel.
+            ' The unit's certificate: its area and volume from its zone (S/V automatic); no problem left (S/V, fuel, plant).
             Dim oCosa As ClGlobal.E_COSA_CALCOLO
             ClGlobal.OutputXML_IMPIANTO_ParametriDefault(oCosa)
             Dim cert As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, False, False, "", oCosa, False)
             cert.CaricaDaXML()
             Assert.Equal({80.0, 300.0, 20.0}, {cert.SNetta_H, cert.VLordo_H, cert.SLordaDisperdente})
             Assert.True(cert.Qhnd > 0)
-            Assert.DoesNotContain(testi, Function(e) e.StartsWith("Hai impostato il calcolo S/V su manuale") OrElse e.Contains("non è stato trovato in archiv"))
+            Assert.Empty(testi)
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try
