@@ -641,7 +641,7 @@ Partial Public Class clProgetto
     End Property
 
     <XmlElement("fc2")>
-    Public Property FattoriConversione_Legge90 As clFattoriDiConversione
+    Public Property FattoriConversione_Legge90 As New clFattoriDiConversione
 
 
 End Class

@@ -448,7 +448,7 @@ Partial Public Class cl11300_2017
 
     Private Sub Epix5_Generazione()
         Select Case CosaCalcolo
-            Case E_COSA_CALCOLO.ANALISI
+            Case E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COSA_CALCOLO.ANALISI
                 Epix5_Generatori_Durate_PnMax_PnMin_Pint()
 
                 'Se qui si è in questa porzione di codice quiesto progetto è di potenziamento
@@ -460,7 +460,7 @@ Partial Public Class cl11300_2017
                 Epix5_H_Generazione_FCClima() '-> porlo canonicamente dopo che il generatore ha effettuato tutti i calcoli
                 Epix5_Generazione_PrimaParte()
                 Epix5_Generazione_SecondaParte_H_W()
-            Case E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA
+            Case E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA
                 ' The reference conditions replace the whole analysis sequence with the
                 ' reference-building calculation.
                 Epix5_Generazione_EDIFICIO_RIFERIMENTO_PROGETTO()
@@ -468,7 +468,7 @@ Partial Public Class cl11300_2017
 
         'la separazione non serve se il calcolo si fa direttamente sul generatore
 
-        If Not CosaCalcolo = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90 AndAlso Not CosaCalcolo = E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA Then
+        If Not CosaCalcolo = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO AndAlso Not CosaCalcolo = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90 AndAlso Not CosaCalcolo = E_COSA_CALCOLO.CONDIZIONI_DI_RIFERIMENTO_TERMOAUTNOMA Then
             ' The hot-water factors are computed before the separation step that uses them.
             Epix5_CentraliTermiche_HW_ProduzioneSenzaPriorita_W_Fattori()
             Epix5_CentraliTermiche_HW_ProduzioneSenzaPriorita_W_Fattori_Separazione_H_W() 'contiene i rendimenti di produzione.

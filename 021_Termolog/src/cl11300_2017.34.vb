@@ -166,7 +166,7 @@ Partial Public Class cl11300_2017
 
         ' Results must be loaded before the loop. The lookups below find plants by GUID and
         ' generators by DB ID in this saved run.
-        Dim Risultati_Legge90_STATO_DI_FATTO As New clSalvataggio_DettagliImpianto_2013(TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, Edificio, progettoCorrente, folderTemp, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        Dim Risultati_Legge90_STATO_DI_FATTO As New clSalvataggio_DettagliImpianto_2013(TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, Edificio, progettoCorrente, folderTemp, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         Risultati_Legge90_STATO_DI_FATTO.CaricaDaXML()
 
         Dim genXML As TERMOLOG.Archivi.clGeneratoreBase_XML

@@ -72,7 +72,7 @@ Partial Public Class cl11300_2017
 
         ' Pompa_Elettrica does not get its Qel primary values written here, yet those values still
         ' enter the Qp sums below.
-        If gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+        If gen_DB.Categoria <> clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Elettrica Then
             outGeneratore.Qel_Primario_ren(nMese) = outGeneratore.Qel(nMese) * progettoCorrente.fpren_EnEl_Off
             outGeneratore.Qel_Primario_nren(nMese) = outGeneratore.Qel(nMese) * progettoCorrente.fpnren_EnEl_Off
             sb.Append("fpren_EnEl_Off: ") : sb.AppendLine(progettoCorrente.fpren_EnEl_Off)
@@ -104,7 +104,7 @@ Partial Public Class cl11300_2017
             ' A condensing boiler referred to the PCI uses the thermal input Qgn_in_th, and every
             ' other generator uses Qgn_in. The result is narrowed to Single. For example, Qgn_in
             ' 1000 with FPren 0.05 and FPnren 1.05 gives 50 renewable and 1050 non-renewable.
-            Dim Qgn_in As Single = IIf(gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_GAS_O_COMBUSTIBILE_FOSSILE, outGeneratore.Qgn_in_th(nMese), outGeneratore.Qgn_in(nMese))
+            Dim Qgn_in As Single = IIf(gen_XML.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Caldaia_a_Condensazione_riferita_al_PCI, outGeneratore.Qgn_in_th(nMese), outGeneratore.Qgn_in(nMese))
 
             outGeneratore.Qgn_in_Primario_ren(nMese) = CSng(Qgn_in * gen_CALCOLO.FPren)
             outGeneratore.Qgn_in_Primario_nren(nMese) = CSng(Qgn_in * gen_CALCOLO.FPnren)
@@ -299,7 +299,7 @@ Partial Public Class cl11300_2017
 
             ' For Pompa_Elettrica a non-zero project kem replaces the fuel's factor, and kem 0
             ' keeps the fuel's value.
-            If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE Then
+            If gen_DB.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.Pompa_Elettrica Then
                 If progettoCorrente.kem <> 0 Then fem = progettoCorrente.kem
             End If
 

@@ -123,7 +123,7 @@ Public Class FinestraTests
     ' panel's box) and the boiler's fuel in the archive (the fuel editor's save), the unit's certificate takes its area
     ' and volume from its zone and no S/V or fuel problem is left. With the wizard's hot water combined with the boiler, the
     ' default heating system deleted with its generator-less generation system, and the radiators' power the zone's
-    ' design power (its only branch), the plant pass finds no problem at all.
+    ' design power (its only branch), the plant pass finds no problem at all, and the unit's primary energy comes out.
     <Fact> Sub Calcolo_11300_del_progetto_da_i_fabbisogni()
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
@@ -136,7 +136,7 @@ Public Class FinestraTests
             Campo(Campo(f, "ctrHOME_datiGenerali1"), "chkS_Automatico").Checked = True
             Dim te = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
             Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = ClGlobal.prog.Comune, .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
-                .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15)}
+                .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15), .N_GG_Riscaldamento = 166}
             For m = 0 To 11
                 roma.Temperatura_MediaMensile_2013(m) = te(m)
                 roma.Irradiazione_Diretta_H_2013(m) = {4, 5, 8, 11, 14, 16, 17, 15, 11, 7, 4, 3}(m)
@@ -197,6 +197,13 @@ Public Class FinestraTests
             cert.CaricaDaXML()
             Assert.Equal({80.0, 300.0, 20.0}, {cert.SNetta_H, cert.VLordo_H, cert.SLordaDisperdente})
             Assert.True(cert.Qhnd > 0)
+            ' Its primary energy: the boiler's gas input with natural gas's factors (the project's defaults: 1.05 non-renewable,
+            ' none renewable), above the need; the design pass's reference building has its own, from its generator's share.
+            Assert.True(cert.Qp_H_nren > cert.Qhnd)
+            Assert.Equal(0.0, CDbl(cert.Qp_H_ren))
+            Dim riferimento As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, False)
+            riferimento.CaricaDaXML()
+            Assert.True(riferimento.Qp_H_nren > riferimento.Qhnd AndAlso riferimento.Qhnd > 0)
             Assert.Empty(testi)
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura
