@@ -515,6 +515,36 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "ZONA RISCALDATA (nuova)"
+
+    ''' <summary>
+    ''' The "new zone" menu's tabular zones with one or two rooms, made as its three- and four-room entries make theirs
+    ''' (frmTermolog.46): the zone written with its rooms, the zone tree brought up to date on it.
+    ''' </summary>
+    Private Sub btnZone_Nuova_Tabellare_1_2_Click(sender As Object, e As EventArgs) Handles btnZone_Nuova_Tabellare_1.Click, btnZone_Nuova_Tabellare_2.Click
+        On Error Resume Next
+        If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
+        Dim r As Integer = Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona("", 0, 0, 0, 0, 2.7, 3, True, pEdificio.UnitàImmobiliari(0).GUID, 0, "", Nothing)
+        For i As Integer = 1 To If(sender Is btnZone_Nuova_Tabellare_2, 2, 1)
+            Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaLocale(r, "Locale " & i, 0, 0, 0)
+        Next
+        CtrHOME_Zone1_Aggiorna()
+    End Sub
+
+    ''' <summary>
+    ''' A new zone of the graphic input: made as the drawing makes one (ctrDispersioni.CreaZona, its geometry from the
+    ''' drawing, no rooms), the zone tree brought up to date on it, then the envelope's drawing, where its rooms are drawn.
+    ''' </summary>
+    Private Sub btnZone_Nuova_Grafica_Click(sender As Object, e As EventArgs) Handles btnZone_Nuova_Grafica.Click
+        On Error Resume Next
+        If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
+        CtrDispersioni1.CreaZona()
+        CtrHOME_Zone1_Aggiorna()
+        GotoIG()
+    End Sub
+
+#End Region
+
 #Region "BACS (classi e stampa)"
 
     ''' <summary>
@@ -856,6 +886,16 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "CONFRONTA (scenario d'insieme)"
+
+    ''' <summary>"Collettivo": a new scenario summing the others, made by the compare page as the diagnosis window's "Raccolta" makes it.</summary>
+    Private Sub btnConfronta_NuovoInsieme_Click(sender As Object, e As EventArgs) Handles btnConfronta_NuovoInsieme.Click
+        On Error Resume Next
+        ctrConfronta1.Scenari_NuovoScenarioInsieme()
+    End Sub
+
+#End Region
+
 #Region "CALCOLO (stato)"
 
     ''' <summary>
@@ -975,6 +1015,12 @@ Partial Public Class frmTermolog
             f.ShowDialog()
         End Using
         IO_AutoSave_InibisciTemporaneo(False)
+    End Sub
+
+    ''' <summary>The mean daylight factor: the needs window on its FLDm page, as the envelope menu's other results open theirs.</summary>
+    Private Sub btnInvolucro_Calcolo_FLDm_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_FLDm.Click
+        On Error Resume Next
+        VisualizzaRisultati_frmFabbisogno(frmFabbisogni.E_TAB.FLDM)
     End Sub
 
 #End Region
@@ -1125,6 +1171,21 @@ Partial Public Class frmTermolog
             ctrHOME_Stampa1.CaricaDocumento(nomeFile)
             ctrHOME_Stampa1.SelezionaDocumento(My.Computer.FileSystem.GetName(nomeFile))
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The summer load's detail print (the print page's "Dettagli di calcolo" asks for it too): the spreadsheet of the
+    ''' sections the user ticks (frmStampa_CarichiEstivi), refused in the demo as the summer report is.
+    ''' </summary>
+    Private Sub btnStampeEstivo_Dettagli_Click(sender As Object, e As EventArgs) Handles btnStampeEstivo_Dettagli.Click
+        On Error Resume Next
+        If Strumenti.Programma.VersioneDEMO Then
+            Strumenti.Programma.MessaggioDEMO("")
+            Exit Sub
+        End If
+        Using f As New frmStampa_CarichiEstivi
+            f.ShowDialog()
+        End Using
     End Sub
 
 #End Region
@@ -1360,6 +1421,20 @@ Partial Public Class frmTermolog
         CtrHOME_Risultati1.Risultati()
     End Sub
 
+    ''' <summary>The zones' usage profiles, edited as the hourly calculation window's own button opens them (a zone first).</summary>
+    Private Sub btnCalcoloDinamico_ProfiliUso_Click(sender As Object, e As EventArgs) Handles btnCalcoloDinamico_ProfiliUso.Click
+        On Error Resume Next
+        If ClGlobal.prog.IstanzaProprieta.gb_numZone <= 0 Then
+            MsgBox("Per definire un profilo d'uso è necessario modellare almeno una zona riscaldata.", MsgBoxStyle.Information, My.Resources.Attenzione)
+            Exit Sub
+        End If
+        Using f As New frmMotoreOrario_Zone
+            f.GuidDiagnosi = ""
+            f.New_Load()
+            f.ShowDialog()
+        End Using
+    End Sub
+
 #End Region
 
 #Region "BARRA QUICK (dati studio)"
@@ -1429,6 +1504,33 @@ Partial Public Class frmTermolog
 
             Zona = Nothing
         Next
+    End Sub
+
+#End Region
+
+#Region "BARRA DI STATO"
+
+    ''' <summary>
+    ''' The status text says what the status strip's progress bar is measuring: it shows while the bar does (the pieces
+    ''' write it as they show the bar). Available: the bar's own state, the window shown or not.
+    ''' </summary>
+    Private Sub ProgressBar_VisibleChanged(sender As Object, e As EventArgs) Handles ProgressBar.VisibleChanged
+        lblStatus.Visible = ProgressBar.Available
+    End Sub
+
+#End Region
+
+#Region "SISMABONUS"
+
+    ''' <summary>
+    ''' The Sismabonus menu: the seismic classification of the unit chosen on the compare tab (where the menu sits),
+    ''' convenevlarix or simplified, handed to TRAVILOG as the scenario panel hands it the reinforcements: its package
+    ''' filled from the project, then the program started.
+    ''' </summary>
+    Private Sub ButSismabonus_Classificazione_Click(sender As Object, e As EventArgs) Handles butConvenevlarix.Click, butSemplificato.Click
+        On Error Resume Next
+        Dim p As New gestioneFileTitanium()
+        p.crea(If(sender Is butSemplificato, gestioneFileTitanium.E_MODULO_TRAVILOG.CLASSIFICAZIONE_SEMPLIFICATO, gestioneFileTitanium.E_MODULO_TRAVILOG.CLASSIFICAZIONE_CONVENEVLARIX), progettoCorrente, ctrConfronta1.GUID_Selezionata, True)
     End Sub
 
 #End Region

@@ -1,0 +1,68 @@
+Imports System.IO
+Imports System.Reflection
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
+Imports Xunit
+
+' Ribbon and status-strip items of the main window that had no code joined, driven as the user drives them (the item's
+' click, the bar shown and hidden).
+Public Class FinestraPulsantiTests
+
+    Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Esegui(o As Object, nome As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(nome, Tutti).Invoke(o, args)
+    End Function
+
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Dim p = o.GetType().GetProperty(nome, Tutti)
+        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nome, Tutti).GetValue(o))
+    End Function
+
+    ' The main window as the program starts it (My.Forms' default instance), with a new report made from the shipped
+    ' empty one, as the start makes it.
+    Private Shared Function FinestraConNuovoProgetto() As Termolog.frmTermolog
+        Dim vuota = Programma.Nome_dbRelazioneVuota
+        Directory.CreateDirectory(Path.GetDirectoryName(vuota))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
+        AggiornaDB.AggiornaRelazioneSDF(vuota)
+        Dim forms = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim f = CType(Campo(forms, "frmTermolog"), Termolog.frmTermolog)
+        Dim t = Programma.GetTempFolder
+        GetType(Termolog.frmTermolog).GetField("FolderTemp", Tutti).SetValue(f, t)
+        Campo(Campo(f, "CtrDispersioni1"), "Ig1").pFolderTemp = t
+        Assert.True(CBool(Esegui(f, "IO_Nuova_Relazione", True, True)))
+        Return f
+    End Function
+
+    ' The Zone tab's "new zone" menu: the tabular entries with one and two rooms, then the graphic one (a zone without
+    ' rooms, its geometry from the drawing), which goes on to the envelope's drawing.
+    <Fact> Sub Nuova_zona_tabellare_e_grafica_dal_menu_delle_zone()
+        Dim f = FinestraConNuovoProgetto()
+        Campo(f, "btnZone_Nuova_Tabellare_1").RaiseClick()
+        Campo(f, "btnZone_Nuova_Tabellare_2").RaiseClick()
+        Campo(f, "btnZone_Nuova_Grafica").RaiseClick()
+
+        Dim zone = ClGlobal.prog.IstanzaProprieta
+        Assert.Equal(3, zone.gb_numZone)
+        Assert.Equal({1, 2, 0}, Enumerable.Range(1, 3).Select(Function(i) zone.gb_Zone(i).numLoc))
+        Assert.Equal({"Locale 1", "Locale 2"}, {zone.gb_Zone(2).Locali_Nomi(1), zone.gb_Zone(2).Locali_Nomi(2)})
+        Dim grafica As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
+        grafica.readFromDB(Nothing, zone.gb_Zone(3).id, False, False)
+        Assert.True(grafica.boolGeometriaGrafica)
+        Assert.Same(Campo(f, "newTabInvolucro"), Campo(f, "TABAttuale"))
+    End Sub
+
+    ' The status strip's text shows while its progress bar does (the CENED import shows the bar and writes the text only).
+    <Fact> Sub Il_testo_di_stato_segue_la_barra_di_avanzamento()
+        Dim f = FinestraConNuovoProgetto()
+        Dim barra = CType(Campo(f, "ProgressBar"), Windows.Forms.ToolStripProgressBar)
+        Dim testo = CType(Campo(f, "lblStatus"), Windows.Forms.ToolStripStatusLabel)
+        testo.Visible = True
+        barra.Visible = False
+        Assert.False(testo.Available)
+        barra.Visible = True
+        Assert.True(testo.Available)
+    End Sub
+
+End Class
