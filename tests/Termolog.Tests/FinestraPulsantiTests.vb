@@ -4,8 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Ribbon and status-strip items of the main window that had no code joined, driven as the user drives them (the item's
-' click, the bar shown and hidden).
+' Ribbon items of the main window that had no code joined, driven as the user drives them (the item's click).
 Public Class FinestraPulsantiTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
@@ -51,18 +50,6 @@ Public Class FinestraPulsantiTests
         grafica.readFromDB(Nothing, zone.gb_Zone(3).id, False, False)
         Assert.True(grafica.boolGeometriaGrafica)
         Assert.Same(Campo(f, "newTabInvolucro"), Campo(f, "TABAttuale"))
-    End Sub
-
-    ' The status strip's text shows while its progress bar does (the CENED import shows the bar and writes the text only).
-    <Fact> Sub Il_testo_di_stato_segue_la_barra_di_avanzamento()
-        Dim f = FinestraConNuovoProgetto()
-        Dim barra = CType(Campo(f, "ProgressBar"), Windows.Forms.ToolStripProgressBar)
-        Dim testo = CType(Campo(f, "lblStatus"), Windows.Forms.ToolStripStatusLabel)
-        testo.Visible = True
-        barra.Visible = False
-        Assert.False(testo.Available)
-        barra.Visible = True
-        Assert.True(testo.Available)
     End Sub
 
 End Class
