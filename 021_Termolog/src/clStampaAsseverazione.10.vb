@@ -33,11 +33,11 @@ Partial Public Class clStampaAsseverazione
         Dim z As New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp)
         z.RetrieveFromDB(cn, clCollezione_ZoneRiscaldate.E_FILTRO.per_EDIFICIO, ClGlobal.edificio, , True)
 
-        Dim Cert_dati_out As Archivi.clCertificazione_OUTPUT
+        Dim Cert_dati_out As Archivi.Risultati.Stampa.clCertificazionePerStampa
         Dim input As ClGlobal.E_COSA_CALCOLO
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(input)
         Dim GUID_CertToLoad As Object = p_ed.GUID
-        Cert_dati_out = New Archivi.clCertificazione_OUTPUT("", foldertemp, GUID_CertToLoad, False, False, False, False, "", input)
+        Cert_dati_out = New Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, GUID_CertToLoad, False, False, False, False, "", input)
 
         Dim NomeFileWord As String = Path.Combine(foldertemp, StampaGenerica.NomeDOC_AsseverazionePortale_ENEA)
         Dim pathFileModello As String = Path.Combine(Strumenti.Programma.Folder_Templates(), StampaGenerica.NomeDOC_AsseverazionePortale_ENEA)

@@ -34,10 +34,10 @@ Partial Public Class clStampaAsseverazione
         zonarisc.RetrieveFromDB(cn, 3, Archivi.ClGlobal.edificio, "", True, True, False)
 
 
-        Dim dat As Archivi.clCertificazione_OUTPUT
+        Dim dat As Archivi.Risultati.Stampa.clCertificazionePerStampa
         Dim cosaCalcolo As Archivi.ClGlobal.E_COSA_CALCOLO
         Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault(cosaCalcolo)
-        dat = New Archivi.clCertificazione_OUTPUT("", foldertemp, p_ed.GUID, False, False, False, False, "", cosaCalcolo)
+        dat = New Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, p_ed.GUID, False, False, False, False, "", cosaCalcolo)
 
 
         ' Output and template share the same file name and differ only by folder.

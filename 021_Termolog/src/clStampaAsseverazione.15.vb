@@ -17,7 +17,7 @@ Partial Public Class clStampaAsseverazione
                                          listaSerramenti As Archivi.Elementi.clCollezioneFinestre,
                                          lstCentraliNew As List(Of Archivi.cl_CentraleTermica),
                                          lstCentrali As List(Of Archivi.cl_CentraleTermica),
-                                         risultati_2013 As Archivi.clCertificazione_OUTPUT,
+                                         risultati_2013 As Archivi.Risultati.Stampa.clCertificazionePerStampa,
                                          cnn As System.Data.SqlServerCe.SqlCeConnection) As String
 
         ' With this in force, any statement that raises is skipped and execution goes on with

@@ -50,7 +50,7 @@ Partial Public Class clStampaAsseverazione
 
         Dim cosaCalcolo As ClGlobal.E_COSA_CALCOLO = Nothing
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(cosaCalcolo)
-        Dim cert As New TERMOLOG.Archivi.clCertificazione_OUTPUT("", foldertemp, CStr(p_ed.GUID), False, False, False, False, "", cosaCalcolo)
+        Dim cert As New TERMOLOG.Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, CStr(p_ed.GUID), False, False, False, False, "", cosaCalcolo)
 
         Dim wordDocument As New WordDocument()
         wordDocument.Open(fileName, Syncfusion.DocIO.FormatType.Doc)

@@ -32,10 +32,10 @@ Partial Public Class clStampaAsseverazione
         File.Copy(f, fnTemp, True)
 
         'carico i risultati del progetto postoperam
-        Dim outputProg As Archivi.clCertificazione_OUTPUT
+        Dim outputProg As Archivi.Risultati.Stampa.clCertificazionePerStampa
         Dim E_COSA_CALCOLO As Archivi.ClGlobal.E_COSA_CALCOLO
         Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault(E_COSA_CALCOLO)
-        outputProg = New Archivi.clCertificazione_OUTPUT("", foldertemp, p_ed.GUID,
+        outputProg = New Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, p_ed.GUID,
                                                                                                      False, False, False, False, "", E_COSA_CALCOLO)
 
         Dim Word_Documento As New WordDocument

@@ -34,7 +34,7 @@ Partial Public Class clStampaAsseverazione
 
         ' c supplies every computed building value printed in Scheda2, and the SLordaDisperdente
         ' used to share photovoltaic power.
-        Dim c As New Archivi.clCertificazione_OUTPUT("", foldertemp, GUID_CentraleTermica, False, False, False, False, "", cosaCalcolo)
+        Dim c As New Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, GUID_CentraleTermica, False, False, False, False, "", cosaCalcolo)
 
         Dim template_document As String
         Dim Temp_strAppoggioFile As String

@@ -89,7 +89,7 @@ Partial Public Class frmTermolog
             End If
             Dim ParamEx As clGlobal.E_COSA_CALCOLO
             clGlobal.OutputXML_IMPIANTO_ParametriDefault(ParamEx)
-            Dim datiEdificio As New Archivi.clCertificazione_OUTPUT("", FolderTemp, IIf(guidUI = "", pEdificio.GUID, guidUI), False, False, False, False, "", ParamEx)
+            Dim datiEdificio As New Archivi.Risultati.Stampa.clCertificazionePerStampa("", FolderTemp, IIf(guidUI = "", pEdificio.GUID, guidUI), False, False, False, False, "", ParamEx)
             Dim connessione As System.Data.SqlServerCe.SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(connessione, Programma.Nome_dbRelazioneCorrente(FolderTemp), True)
             Dim ColInv As New Archivi.Edificio.clCollezioneDispersioni_11300(prog, clGlobal.folderTemp)

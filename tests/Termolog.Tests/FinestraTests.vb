@@ -123,7 +123,8 @@ Public Class FinestraTests
     ' panel's box) and the boiler's fuel in the archive (the fuel editor's save), the unit's certificate takes its area
     ' and volume from its zone and no S/V or fuel problem is left. With the wizard's hot water combined with the boiler, the
     ' default heating system deleted with its generator-less generation system, and the radiators' power the zone's
-    ' design power (its only branch), the plant pass finds no problem at all, and the unit's primary energy comes out.
+    ' design power (its only branch), the plant pass finds no problem at all, and the unit's primary energy comes out, into
+    ' its APE.
     <Fact> Sub Calcolo_11300_del_progetto_da_i_fabbisogni()
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
@@ -204,6 +205,12 @@ Public Class FinestraTests
             Dim riferimento As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, False)
             riferimento.CaricaDaXML()
             Assert.True(riferimento.Qp_H_nren > riferimento.Qhnd AndAlso riferimento.Qhnd > 0)
+            ' The APE the print's XML export writes from these results carries the unit's EPgl,nren.
+            Dim ua = ClGlobal.edificio.UnitàImmobiliari(0)
+            Dim xml = Path.Combine(ClGlobal.folderTemp, "APE.xml")
+            Call New Termolog.Elementi.Attestato(ua.GUID, Nothing, ClGlobal.folderTemp, frmTermolog.E_QUALE_STAMPA.SINTESI, False, "").EsportaCertificatoXML(xml, ClGlobal.prog, ua)
+            Dim classificazione = XDocument.Load(xml).Root.Element("prestazioneGlobale").Element("prestazioneEnergeticaGlobale").Element("classificazione")
+            Assert.Equal(Math.Round(cert.Ep_gl_nren, 2), Val(classificazione.Element("epglnren").Value), 2)
             Assert.Empty(testi)
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura

@@ -84,7 +84,7 @@ Partial Public Class Attestato
         ' coseDaCalcolare_fittizio starts at the enum's zero value. The same variable then goes to
         ' the certificate builder below.
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(coseDaCalcolare_fittizio)
-        risultati_2013 = New Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_UI, False, False, False, False, "", coseDaCalcolare_fittizio)
+        risultati_2013 = New Archivi.Risultati.Stampa.clCertificazionePerStampa("", folderTemp, GUID_UI, False, False, False, False, "", coseDaCalcolare_fittizio)
 
         'SOSTITUISCO LE VARIABILI DELLA CERTIFICAZIONE NEL DOCUMENTO
         risultati_2013.SostituisciCampiCertificazione(txText, prog)

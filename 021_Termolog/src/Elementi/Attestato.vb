@@ -22,7 +22,7 @@ Namespace Elementi
         Private stato As Label = Nothing
         Private frmStatus As frmStatus
         Private DettagliImpianto As clSalvataggio_DettagliImpianto_2013
-        Private risultati_2013 As clCertificazione_OUTPUT
+        Private risultati_2013 As clCertificazionePerStampa
         Private folderTemp As String = ""
         Private GUID As String = ""
         Private interoEdificio As Boolean
@@ -91,7 +91,7 @@ Namespace Elementi
 
             ' This must be created before SettaUM_2013 and the plant checks below, which both read
             ' it.
-            risultati_2013 = New clCertificazione_OUTPUT("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  cosaCalcoloDefault)
+            risultati_2013 = New clCertificazionePerStampa("", folderTemp, GUID, False, False, _scenarioMigliorato, False, guidscenario,  cosaCalcoloDefault)
             SettaUM_2013(risultati_2013)
 
             UsoPompe_HW = False
