@@ -134,8 +134,9 @@ Partial Public Class ctrHOME_DatiGenerali
         ' inizializzo cmbAlbedo: 
         cmbAlbedo.BeginUpdate()
         Dim pListaAlbedo As New List(Of String)
-        ' Entries 0..15 are the predefined albedo values, which puts "Personalizzato" at index 16.
-        For I = 0 To 15
+        ' Entries 0..16 are the predefined albedo values (index = value; 0, no member, shows as Erba secca), which puts
+        ' "Personalizzato" at index 17.
+        For I = 0 To 16
             pListaAlbedo.Add(clProgetto.Albedo_FromENUM_ToStringa(I))
         Next
         pListaAlbedo.Add("Personalizzato")
