@@ -789,3 +789,93 @@ CREATE TABLE [Combustibili] (
   [Cloud] bit,
   [sync] bit
 );
+
+-- Gas networks (027 RetiGas, 006's archive update): Gas with the columns DAGas / Elementi.Gas name (heat values in
+-- kJ/m3, density in kg/m3 and kinematic viscosity in mm2/s, the RetiGas windows scale it by 1e-6, all at 0 C and
+-- 1013.25 mbar, the normal state c_gas keeps), SerieTubi and Tubi with the columns DATubi / Elementi.Tubo name
+-- (Materiale: 0 steel, 1 copper, 2 polyethylene, as Tubo.MaterialeTubo; mm, kg/m; IDProduttore 0 = from the standard).
+-- Rows: the reference gases of EN 437 for the 2nd and 3rd family (G20, G31, G30; EN 437 gives them at 15 C, here x
+-- 288.15/273.15), the series the archive update AggiornamentoDBsqlce_v204 names (same IDSerie), and the pipes of the
+-- steel EN 10255 medium series, copper EN 1057 and PE EN 1555 SDR 11 (outside diameter and wall of the standards).
+CREATE TABLE [Gas] (
+  [IDGas] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Nome] nvarchar(50),
+  [Famiglia] int,
+  [PotCalorificoInf] numeric(18,4),
+  [PotCalorificoSup] numeric(18,4),
+  [Densita] numeric(18,4),
+  [Viscosita] numeric(18,4),
+  [Massa] numeric(18,4)
+);
+INSERT INTO [Gas] ([IDGas],[Nome],[Famiglia],[PotCalorificoInf],[PotCalorificoSup],[Densita],[Viscosita],[Massa]) VALUES (1,'Metano (G20)',2,35888,39855,0.555,14.3,0.7176);
+INSERT INTO [Gas] ([IDGas],[Nome],[Famiglia],[PotCalorificoInf],[PotCalorificoSup],[Densita],[Viscosita],[Massa]) VALUES (2,'Propano (G31)',3,92832,100902,1.550,3.7,2.004);
+INSERT INTO [Gas] ([IDGas],[Nome],[Famiglia],[PotCalorificoInf],[PotCalorificoSup],[Densita],[Viscosita],[Massa]) VALUES (3,'Butano (G30)',3,122465,132718,2.075,2.5,2.683);
+CREATE TABLE [SerieTubi] (
+  [IDSerie] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [DescrizioneSerie] nvarchar(100)
+);
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (1,'ACCIAIO non legato UNI EN 10255 Serie Media');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (2,'ACCIAIO non legato UNI EN 10255 Tipo L - Serie Leggera');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (3,'ACCIAIO non legato UNI EN 10255 Tipo L2 - Serie Leggera');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (4,'ACCIAIO non legato UNI EN 10255 Serie Pesante');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (5,'ACCIAIO UNI EN 10208 - Allacci metano - Tubi saldati');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (6,'ACCIAIO UNI EN 10208 - Allacci metano - Tubi senza saldatura');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (7,'ACCIAIO UNI EN 10208 - Condotte metano - Tubi senza saldatura');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (8,'ACCIAIO UNI EN 10208 - Condotte metano - Tubi saldati');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (9,'ACCIAIO UNI 8863 Serie Leggera');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (10,'ACCIAIO UNI 8863 Serie Media');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (11,'ACCIAIO UNI 8863 Serie Pesante');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (12,'RAME CRUDO PN 20');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (13,'RAME EN 1057');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (14,'POLIETILENE PE 25 UNI7990-79 PN10');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (15,'POLIETILENE UNI EN 1555 - Tubi PE - SDR 17.6');
+INSERT INTO [SerieTubi] ([IDSerie],[DescrizioneSerie]) VALUES (16,'POLIETILENE UNI EN 1555 - Tubi PE - SDR 11');
+CREATE TABLE [Tubi] (
+  [IDTubo] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [IDProduttore] int DEFAULT 0,
+  [IDSerie] int,
+  [Nome] nvarchar(50),
+  [Descrizione] nvarchar(100),
+  [Materiale] int,
+  [DiametroNominale] numeric(18,4),
+  [DiametroInterno] numeric(18,4),
+  [Spessore] numeric(18,4),
+  [ScabrezzaNuovo] numeric(18,4),
+  [ScabrezzaUsato] numeric(18,4),
+  [Filettatura] nvarchar(10),
+  [MassaMetro] numeric(18,4),
+  [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Autore] int, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint,
+  [RicavatoDa] int, [Preferito] bit, [note] ntext
+);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 8 (1/4")','13.5 x 2.3',0,8,8.9,2.3,0.05,0.15,'1/4"',0.65,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 10 (3/8")','17.2 x 2.3',0,10,12.6,2.3,0.05,0.15,'3/8"',0.852,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 15 (1/2")','21.3 x 2.6',0,15,16.1,2.6,0.05,0.15,'1/2"',1.22,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 20 (3/4")','26.9 x 2.6',0,20,21.7,2.6,0.05,0.15,'3/4"',1.58,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 25 (1")','33.7 x 3.2',0,25,27.3,3.2,0.05,0.15,'1"',2.44,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 32 (1 1/4")','42.4 x 3.2',0,32,36,3.2,0.05,0.15,'1 1/4"',3.14,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 40 (1 1/2")','48.3 x 3.2',0,40,41.9,3.2,0.05,0.15,'1 1/2"',3.61,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 50 (2")','60.3 x 3.6',0,50,53.1,3.6,0.05,0.15,'2"',5.1,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 65 (2 1/2")','76.1 x 3.6',0,65,68.9,3.6,0.05,0.15,'2 1/2"',6.51,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 80 (3")','88.9 x 4',0,80,80.9,4,0.05,0.15,'3"',8.47,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,1,'DN 100 (4")','114.3 x 4.5',0,100,105.3,4.5,0.05,0.15,'4"',12.1,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 10 x 1','10 x 1',1,10,8,1,0.0015,0.0015,'',0.252,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 12 x 1','12 x 1',1,12,10,1,0.0015,0.0015,'',0.308,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 14 x 1','14 x 1',1,14,12,1,0.0015,0.0015,'',0.363,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 15 x 1','15 x 1',1,15,13,1,0.0015,0.0015,'',0.391,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 16 x 1','16 x 1',1,16,14,1,0.0015,0.0015,'',0.419,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 18 x 1','18 x 1',1,18,16,1,0.0015,0.0015,'',0.475,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 22 x 1','22 x 1',1,22,20,1,0.0015,0.0015,'',0.587,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 28 x 1.5','28 x 1.5',1,28,25,1.5,0.0015,0.0015,'',1.111,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 35 x 1.5','35 x 1.5',1,35,32,1.5,0.0015,0.0015,'',1.405,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 42 x 1.5','42 x 1.5',1,42,39,1.5,0.0015,0.0015,'',1.699,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,13,'Cu 54 x 2','54 x 2',1,54,50,2,0.0015,0.0015,'',2.908,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 20 SDR 11','20 x 3',2,20,14,3,0.007,0.007,'',0.153,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 25 SDR 11','25 x 3',2,25,19,3,0.007,0.007,'',0.198,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 32 SDR 11','32 x 3',2,32,26,3,0.007,0.007,'',0.261,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 40 SDR 11','40 x 3.7',2,40,32.6,3.7,0.007,0.007,'',0.403,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 50 SDR 11','50 x 4.6',2,50,40.8,4.6,0.007,0.007,'',0.627,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 63 SDR 11','63 x 5.8',2,63,51.4,5.8,0.007,0.007,'',0.995,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 75 SDR 11','75 x 6.8',2,75,61.4,6.8,0.007,0.007,'',1.391,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 90 SDR 11','90 x 8.2',2,90,73.6,8.2,0.007,0.007,'',2.012,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 110 SDR 11','110 x 10',2,110,90,10,0.007,0.007,'',3,1);
+INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 125 SDR 11','125 x 11.4',2,125,102.2,11.4,0.007,0.007,'',3.885,1);

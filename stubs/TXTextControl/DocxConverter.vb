@@ -28,9 +28,27 @@ Namespace TXTextControl
                         End If
                     ElseIf TypeOf el Is W.Table Then
                         Dim start = tc.TextLength
-                        Dim rows = el.Elements(Of W.TableRow)().Select(Function(r) String.Join(vbTab, r.Elements(Of W.TableCell)().Select(Function(c) String.Join(" ", c.Elements(Of W.Paragraph)().Select(Function(p) p.InnerText))))).ToList()
-                        Dim text = String.Join(vbLf, rows)
+                        Dim campi As New List(Of Tuple(Of String, Integer, Integer))
+                        Dim sb As New System.Text.StringBuilder()
+                        For Each r In el.Elements(Of W.TableRow)()
+                            If sb.Length > 0 Then sb.Append(vbLf)
+                            Dim primaCella = True
+                            For Each c In r.Elements(Of W.TableCell)()
+                                If Not primaCella Then sb.Append(vbTab)
+                                primaCella = False
+                                Dim primoPar = True
+                                For Each p In c.Elements(Of W.Paragraph)()
+                                    If Not primoPar Then sb.Append(" ")
+                                    primoPar = False
+                                    CellText(p, sb, campi)
+                                Next
+                            Next
+                        Next
+                        Dim text = sb.ToString()
                         Append(tc, text, Nothing, System.Drawing.Color.Empty)
+                        For Each f In campi
+                            AddField(tc, f.Item1, start + f.Item2, f.Item3, tc.Font, System.Drawing.Color.Empty, settings)
+                        Next
                         Dim t As New Table(tc, start, text.Length, tc.TableList.Count + 10)
                         tc.TableList.Add(t)
                         tc.TrackItem(t)
@@ -129,6 +147,31 @@ Namespace TXTextControl
                 tc.Select(paraStart, tc.TextLength - paraStart)
                 tc.SelectionAlignment = If(jc.Value = W.JustificationValues.Center, System.Windows.Forms.HorizontalAlignment.Center, If(jc.Value = W.JustificationValues.Right OrElse jc.Value = W.JustificationValues.End, System.Windows.Forms.HorizontalAlignment.Right, System.Windows.Forms.HorizontalAlignment.Left))
             End If
+        End Sub
+
+        ''' <summary>A table cell's paragraph: its shown text (field codes left out) into sb, each field as (code, offset in sb, length).</summary>
+        Private Shared Sub CellText(xp As W.Paragraph, sb As System.Text.StringBuilder, campi As List(Of Tuple(Of String, Integer, Integer)))
+            Dim inField = False, inResult = False, code As New System.Text.StringBuilder(), fieldStart = 0
+            For Each el In xp.Descendants()
+                If TypeOf el Is W.SimpleField Then
+                    Dim sf = CType(el, W.SimpleField)
+                    campi.Add(Tuple.Create(sf.Instruction?.Value, sb.Length, sf.InnerText.Length))
+                ElseIf TypeOf el Is W.FieldChar Then
+                    Dim k = CType(el, W.FieldChar).FieldCharType.Value
+                    If k = W.FieldCharValues.Begin Then
+                        inField = True : inResult = False : code.Clear() : fieldStart = sb.Length
+                    ElseIf k = W.FieldCharValues.Separate Then
+                        inResult = True
+                    ElseIf k = W.FieldCharValues.End AndAlso inField Then
+                        campi.Add(Tuple.Create(code.ToString(), fieldStart, sb.Length - fieldStart))
+                        inField = False : inResult = False
+                    End If
+                ElseIf TypeOf el Is W.FieldCode Then
+                    code.Append(el.InnerText)
+                ElseIf TypeOf el Is W.Text AndAlso (Not inField OrElse inResult) Then
+                    sb.Append(el.InnerText)
+                End If
+            Next
         End Sub
 
         ''' <summary>A MERGEFIELD (or form field) becomes an application field over its shown text; «name» is shown when the result was empty.</summary>
