@@ -6,24 +6,33 @@ Imports Xunit
 
 ' The jobs of the gas-network program, through its main window as the program runs it.
 Public Class RetiGasTests
-    Private Shared Function Diametri(ParamArray di As Double()) As List(Of tElemento.c_diamat)
-        Return di.Select(Function(d) New tElemento.c_diamat(d, "Acciaio") With {.DN = d, .epsilon = 0.05}).ToList
-    End Function
+    ''' <summary>The archive and the report's templates as the README's start steps put them in the user's folder.</summary>
+    Shared Sub New()
+        Dim db As String = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates())
+        For Each modello In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates"))
+            File.Copy(modello, Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), Path.GetFileName(modello)), True)
+        Next
+    End Sub
 
     Private Shared Function NuovoTubo(frm As frmMAIN, da As NShape, a As NShape) As tTubo
         Dim t As tTubo = frm.Collega(da, a).Tag
         t.autolunghezza = False : t.Lunghezza = 2
-        t.diametriPossibili = Diametri(10, 16, 20, 26)
-        t.d_min = t.diametriPossibili.First : t.d_max = t.diametriPossibili.Last
         Return t
     End Function
 
-    ''' <summary>Contatore (metano, 5 m/s) - [valvola -] tubo di 2 m - caldaia da 36 kW, pipe sizes 10/16/20/26 mm.</summary>
+    ''' <summary>The parameters window confirmed as it opens (the archive's first gas, methane, and the steel EN 10255
+    ''' medium series), then contatore (5 m/s) - [valvola -] tubo di 2 m - caldaia da 36 kW.</summary>
     Private Shared Function Rete(frm As frmMAIN, ByRef tubo As tTubo, ByRef caldaia As tCaldaia, Optional valvola As NShape = Nothing) As tContatore
+        Using w As New frmWizard With {.gas = Tools.DefaultGas}
+            w.Show()
+            CType(w.AcceptButton, Button).PerformClick()
+        End Using
         Dim sc As NShape = frm.AggiungiElemento("tContatore", 50, 50)
         Dim su As NShape = frm.AggiungiElemento("tCaldaia", 250, 50)
         Dim ctr As tContatore = sc.Tag
-        ctr.gas = New c_gas With {.nome = "Metano", .ro = 0.8, .nu = 0.000015, .Hi = 36000, .famiglia = 2}
         ctr.vlim = 5 : ctr.pressioneErogazione = 20
         If valvola IsNot Nothing Then
             NuovoTubo(frm, sc, valvola)
@@ -66,10 +75,12 @@ Public Class RetiGasTests
             Dim tubo As tTubo = Nothing, caldaia As tCaldaia = Nothing
             Rete(frm, tubo, caldaia)
             Assert.Single(frm.Calcola())
-            Assert.Equal(3.6, caldaia.Q, 6)
-            Assert.Equal(3.6, tubo.Q, 6)
-            ' 3.6 m³/h at 5 m/s needs 15.96 mm: the next size is 16
-            Assert.Equal(16, tubo.Di)
+            ' 36 kW of methane (Hi 35888 kJ/m³): 3.611 m³/h
+            Assert.Equal(36 * 3600 / 35888.0, caldaia.Q, 6)
+            Assert.Equal(caldaia.Q, tubo.Q, 6)
+            ' 3.611 m³/h at 5 m/s needs 15.98 mm: the next steel pipe is DN 15, 21.3 x 2.6 (16.1 mm)
+            Assert.Equal(15, tubo.diaMat.DN)
+            Assert.Equal(16.1, tubo.Di, 6)
             Assert.InRange(tubo.V, 4.9, 5)
             Assert.True(tubo.dPd > 0)
             Assert.Equal(tubo.dPd + tubo.dPl + tubo.dPh, caldaia.dP, 9)
@@ -83,7 +94,9 @@ Public Class RetiGasTests
             Rete(frm, tubo, caldaia)
             tubo.Lunghezza = 40
             frm.Calcola()
-            Assert.Equal(26, tubo.Di)
+            ' DN 15 loses 8.6 mbar and DN 20 2.0 mbar over 40 m: DN 25 (27.3 mm) loses 0.67
+            Assert.Equal(25, tubo.diaMat.DN)
+            Assert.InRange(caldaia.dP, 0.6, 0.75)
             Assert.True(caldaia.dP < caldaia.dPMax)
         End Using
     End Sub
@@ -105,7 +118,7 @@ Public Class RetiGasTests
             Dim ctr As tContatore = Rete(frm, tubo, caldaia, sv)
             frm.Calcola()
             Dim valvola As tValvola = sv.Tag
-            Assert.Equal(16, valvola.Di)
+            Assert.Equal(16.1, valvola.Di, 6)
             Assert.Equal(0.12 * ctr.gas.roS * tubo.V ^ 2 / 200, valvola.dPl, 9)
         End Using
     End Sub
@@ -124,16 +137,24 @@ Public Class RetiGasTests
             Assert.Equal("Villetta", Globale.laReteGas.DatiGenerali.Nome)
             Assert.Equal(3, frm.Layer.Children(Nothing).Count)
             Dim radice As TreeNode = frm.Calcola().Single
-            Assert.Equal("Metano", CType(radice.Tag, tContatore).gas.nome)
+            Assert.Equal("Metano (G20)", CType(radice.Tag, tContatore).gas.nome)
             Assert.Equal(dP, CType(radice.Nodes(0).Nodes(0).Tag, tCaldaia).dP, 9)
         End Using
     End Sub
 
     <Fact> Public Sub Relazione_ScriveIlDocumento()
         Dim cartella As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString)).FullName
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         Using frm As New frmMAIN
-            Rete(frm, Nothing, Nothing)
-            Assert.True(File.Exists(frm.Relazione(cartella)))
+            Dim tubo As tTubo = Nothing, caldaia As tCaldaia = Nothing
+            Dim ctr As tContatore = Rete(frm, tubo, caldaia)
+            ctr.Nome = "Contatore via Roma"
+            Dim testo As String = File.ReadAllText(frm.Relazione(cartella))
+            ' the shipped UNI 7129 template's fields and tables hold the network: meter, pipe, its size and losses
+            Assert.Contains("Contatore via Roma", testo)
+            Assert.Contains(tubo.Nome & vbTab & "2,00", testo)
+            Assert.Contains("16,1" & vbTab & "15", testo)
+            Assert.Contains(Format(caldaia.dP, "0.000"), testo)
         End Using
     End Sub
 End Class
