@@ -56,20 +56,17 @@ Public Class PDCTests
         Assert.Equal(CByte(2), q.locali(0).schedH(0)(8))
     End Sub
 
-    ' Report: the cover template's «copertina» group is filled with the project's address and municipality.
+    ' Report: the shipped templates (copied to the user's Templates folder as the start steps copy them) are filled
+    ' with the project's address and municipality on the cover and its rooms in chapter 2.
     <Fact>
     Public Sub RelazioneDalModello()
-        Dim tpl = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione_PDC_copertina.docx")
-        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(tpl))
-        Dim d As New Syncfusion.DocIO.DLS.WordDocument()
-        Dim par = d.AddSection().AddParagraph()
-        par.AppendField("TableStart:copertina", Syncfusion.DocIO.FieldType.FieldMergeField)
-        par.AppendField("indirizzoEdificio", Syncfusion.DocIO.FieldType.FieldMergeField)
-        par.AppendField("Comune", Syncfusion.DocIO.FieldType.FieldMergeField)
-        par.AppendField("TableEnd:copertina", Syncfusion.DocIO.FieldType.FieldMergeField)
-        d.Save(tpl)
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates())
+        For Each modello In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates"))
+            IO.File.Copy(modello, IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), IO.Path.GetFileName(modello)), True)
+        Next
         TERMOLOG.Archivi.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto With {.istanzaComune = New TERMOLOG.Archivi.Elementi.Comune}
         frmMAIN.ilProgetto = New clPDC With {.Comune = "Torino", .Indirizzo = "Via Roma", .civico = "7"}
+        frmMAIN.ilProgetto.locali.Add(New ProgettoPDC.clLocale With {.nome = "Soggiorno", .S = 24})
         Dim out = IO.Path.Combine(IO.Path.GetTempPath(), "pdc_relazione_test.docx")
         Dim r As New clRelazionePDC With {.BackgroundWorker1 = New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}}
         r.stampa(out)
@@ -77,6 +74,7 @@ Public Class PDCTests
         Dim testo = New Syncfusion.DocIO.DLS.WordDocument(out).GetText()
         Assert.Contains("Via Roma 7", testo)
         Assert.Contains("Torino", testo)
+        Assert.Contains("locali: Soggiorno", testo)
     End Sub
     ' Calcolo panel: shown in a window, its chart draws a room's hourly heating (+) and cooling (-) power, as the
     ' calculation does for each room, and writes it as grafico-0.png in the temporary folder for the report.
