@@ -67,6 +67,30 @@ Public Class FinestraApeTests
         End Using
     End Sub
 
+    ''' <summary>The printed APE as the print's APE button fills it (Stampa_ACE_Legge90 behind its demo and licence checks, then
+    ''' Stampa_Documento_ConCampi past the review dialogs): the shipped template copied to the user's Templates folder as the
+    ''' start steps copy it, loaded in a text control, the municipality's fields, then the unit's (Stampa_Singola_UI_2013).</summary>
+    <Fact> Sub APE_StampatoDalModello()
+        Using f = NuovaRelazione()
+            UnaZona(f)
+            Dim ua = ClGlobal.edificio.UnitàImmobiliari(0)
+            ua.Nome = "Alloggio A" : ua.Dati_Aggiuntivi.Foglio = "7" : ua.Dati_Aggiuntivi.Particella = "301"
+            Directory.CreateDirectory(Programma.Folder_Templates())
+            Dim modello = "Attestato di prestazione energetica degli edifici.doc"
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", modello), Path.Combine(Programma.Folder_Templates(), modello), True)
+            Dim txtc As New TXTextControl.TextControl()
+            txtc.CreateControl()
+            GestoreTxtControl.CaricaFile(txtc, Path.Combine(Programma.Folder_Templates(), modello), False)
+            Call New TERMOLOG.Archivi.Elementi.ComunePerStampa(f.progettoCorrente.Comune, Programma.Nome_db).SostituisciCampiComune(txtc)
+            Call New Termolog.Elementi.Attestato(ua.GUID, txtc, ClGlobal.folderTemp, frmTermolog.E_QUALE_STAMPA.ACE_APE_AQE, False, "").Stampa_Singola_UI_2013(ua.GUID)
+            Assert.Contains("Subalterno: Alloggio A", txtc.Text)
+            Assert.Contains("Foglio: 7", txtc.Text)
+            Assert.Contains("Particella: 301", txtc.Text)
+            Assert.Contains("Aut: X", txtc.Text)
+            Assert.DoesNotContain("«Ep_gl_nren»", txtc.Text)
+        End Using
+    End Sub
+
     ''' <summary>The hourly dynamic calculation as the calculation tab's button runs it for an hourly (ISO 52016) project,
     ''' past the handler's demo and licence checks (frmTermolog.Orario_Calcolo): the results page's hourly view, the
     ''' pre-calculation dialog answered as the user does (ideal plant on 24 h, OK), the engine on its thread, the zone's hourly
