@@ -107,6 +107,33 @@ Public Class INAILTests
         File.Delete(pdf)
     End Sub
 
+    ' The technical report as its print window compiles it past the licence check (butStampa_Click, then
+    ' compila_RelazioneStrutturale) with the cover and general data chapters ticked: the shipped templates, copied to the
+    ' user's Templates folder as the start steps copy them, hold the dossier's municipality and address.
+    <Fact>
+    Public Sub RelazioneTecnicaDaiModelli()
+        Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates())
+        For Each modello In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates"), "INAIL_*")
+            File.Copy(modello, Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), Path.GetFileName(modello)), True)
+        Next
+        Dim f = NuovaPratica()
+        Ctl(Of Control)(f, "P01_Imp_comune").Text = "Bergamo"
+        Ctl(Of Control)(f, "P01_Imp_via").Text = "Via Tasso"
+        f.Registra()
+        Dim cartella = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))).FullName
+        Dim testo As String
+        Using p As New frmPrestampa(frmPrestampa.E_TIPO_STAMPA_INAIL.RELAZIONE_TECNICA, cartella)
+            For Each c In p.Controls.Find("tlRelazioneTecnica", True)(0).Controls.OfType(Of CheckBox)()
+                c.Checked = c.Name = "chkCopertina" OrElse c.Name = "chkDatiGenerali"
+            Next
+            GetType(frmPrestampa).GetMethod("compila_RelazioneStrutturale", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(p, Nothing)
+            testo = File.ReadAllText(p.nomeFileFinale)
+        End Using
+        Chiudi(f)
+        Assert.Contains("comuneimpianto: Bergamo", testo)
+        Assert.Contains("indirizzoimpianto: Via Tasso", testo)
+    End Sub
+
     ' The pressure vessels page lists the closed vessels of the groups and the circuits with their category
     ' from pressure × capacity: 3 bar × 100 l = 300 is II; 0.5 bar × 800 l = 400 would be I, but a capacity over
     ' 750 l makes it III; an open vessel and 1 bar × 40 l (under 50) are not listed.
