@@ -144,4 +144,25 @@ Public Class ContabilizzazioneFinestraTests
             Next
         Next
     End Function
+    ' The condominium's print (btnCondominio_Stampa_Click past its demo check and the chapter choice: cover and chapter I):
+    ' the shipped templates, copied to the user's Templates folder as the start steps copy them, hold the condominium's
+    ' name, its building and its unit, each inserted at its chapter's placeholder.
+    <Fact>
+    Public Sub StampaCondominio_DaiModelliSpediti()
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates())
+        For Each modello In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates"), "Contabilizzazione_*")
+            IO.File.Copy(modello, IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), IO.Path.GetFileName(modello)), True)
+        Next
+        Using f As New frmMAIN
+            Assert.True(f.IO_Nuovo(True))
+            Globale.ilCondo = Condominio("Condominio Aurora")
+            Using tx As New TXTextControl.TextControl, barra As New ProgressBar, etichetta As New Label
+                tx.CreateControl()
+                Call New clStampa_Condominio(tx, Globale.ilCondo, New List(Of Boolean) From {True, True, False}, barra, etichetta).CompilaTutto()
+                Assert.Contains("NOMECONDOMINIO: Condominio Aurora", tx.Text)
+                Assert.Contains("NOME_EDIFICIO: Scala A", tx.Text)
+                Assert.Contains("NOME_UI: Interno 1", tx.Text)
+            End Using
+        End Using
+    End Sub
 End Class
