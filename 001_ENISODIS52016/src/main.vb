@@ -55,6 +55,12 @@ Module main
         m.general.socketTX = CInt(args(3))
         m.general.socketRX = CInt(args(4))
 
+        ' The input file gives no hourly power: every hour gets the zone's heating and cooling power, as 024 sets them.
+        For Each s In m.schedule
+            s.FIH = CSng(m.general.Phi_H)
+            s.FIC = CSng(-m.general.Phi_C)
+        Next
+
         m.evaluate()
     End Sub
 End Module
