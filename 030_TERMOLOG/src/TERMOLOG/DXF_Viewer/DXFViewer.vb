@@ -911,7 +911,7 @@ Public Class DXFViewer
 
                 ' The temp name uses only the file name, so drawings with the same name in
                 ' different folders share one image file.
-                Dim nomeImg As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & Path.GetFileName(nomefile) & ".jpg"
+                Dim nomeImg As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, Path.GetFileName(nomefile) & ".jpg")
                 ' Any exception outside the inner Try ends the loop, and the remaining files keep
                 ' their placeholder.
                 If File.Exists(nomeImg) Then File.Delete(nomeImg)

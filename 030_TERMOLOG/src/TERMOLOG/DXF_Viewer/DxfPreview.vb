@@ -21,7 +21,7 @@ Public Class DxfPreview
         Dim h_cad As WW.Cad.Drawing.GDI.GDIGraphics3D = Nothing, bo As WW.Math.Bounds3D = New WW.Math.Bounds3D, m As WW.Math.Matrix4D = WW.Math.Matrix4D.Identity
         ' The temp name uses only the file name, so sources with the same name in different
         ' folders share one image. Any earlier copy is deleted first.
-        Dim fileimg As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & IO.Path.GetFileName(nomeFile) & ".jpg"
+        Dim fileimg As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, IO.Path.GetFileName(nomeFile) & ".jpg")
         If File.Exists(fileimg) Then File.Delete(fileimg)
         Dim doc As WW.Cad.Model.DxfModel = Nothing
         If Not forzaLista AndAlso (nomeFile.ToLower.EndsWith(".dxf") OrElse nomeFile.ToLower.EndsWith(".dwg")) Then
@@ -181,7 +181,7 @@ Public Class DxfPreview
         If pct.Size.IsEmpty Then Exit Function    ' evita errori se tentata disegnare con larghezza pari a ZERO
         Dim scx As Single = pct.Width, scy As Single = pct.Height
         Dim h_cad As WW.Cad.Drawing.GDI.GDIGraphics3D = Nothing, bo As WW.Math.Bounds3D = New WW.Math.Bounds3D, m As WW.Math.Matrix4D = WW.Math.Matrix4D.Identity
-        Dim fileimg As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & IO.Path.GetFileName(nomeFile) & ".jpg"
+        Dim fileimg As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, IO.Path.GetFileName(nomeFile) & ".jpg")
         If File.Exists(fileimg) Then File.Delete(fileimg)
         Dim doc As WW.Cad.Model.DxfModel = Nothing
         If Not forzaLista AndAlso (nomeFile.ToLower.EndsWith(".dxf") OrElse nomeFile.ToLower.EndsWith(".dwg")) Then
@@ -360,7 +360,7 @@ Public Class DxfPreview
         Dim bo As WW.Math.Bounds3D = New WW.Math.Bounds3D
         Dim m As WW.Math.Matrix4D = WW.Math.Matrix4D.Identity
 
-        Dim fileimg As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\" & IO.Path.GetFileName(nomeFile) & ".jpg"
+        Dim fileimg As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, IO.Path.GetFileName(nomeFile) & ".jpg")
         If File.Exists(fileimg) Then File.Delete(fileimg)
 
         Dim nl As Integer = model.Layers.Count
