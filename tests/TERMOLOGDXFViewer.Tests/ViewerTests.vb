@@ -80,4 +80,30 @@ Public Class ViewerTests
     Public Sub IfcModeListsOnlyIfcFiles()
         Assert.Equal({"b.ifc"}, Listed(DXFViewer.E_VIEW.IFC))
     End Sub
+
+    <Fact>
+    Public Sub TheFileTileShowsTheDrawingsPreview()
+        Dim folder = NewFolder(), name = Guid.NewGuid().ToString("N") & ".dxf"
+        WriteDxf(folder, name)
+        Using f As New Form With {.Size = New Size(400, 600)}, v As New DXFViewer With {.Dock = DockStyle.Fill}
+            f.Controls.Add(v)
+            f.Show()
+            v.CartellaDXF = folder
+            v.CartellaINI = NewFolder()
+            v.Aggiorna()
+            Dim flow = v.Controls.Find("FlowLayoutPanel1", True)(0)
+            ' The tiles come from a background worker; their previews are then drawn on a thread that saves each one
+            ' in the temp folder and sets it on the file's tile.
+            Dim tile As RadioButton = Nothing, until = Now.AddSeconds(20)
+            Do While tile Is Nothing AndAlso Now < until
+                Application.DoEvents()
+                tile = flow.Controls.Cast(Of Control).SelectMany(Function(p) p.Controls.OfType(Of RadioButton)).FirstOrDefault()
+            Loop
+            v.attendiAnteprime()
+            Application.DoEvents()
+            Assert.True(File.Exists(Path.Combine(Path.GetTempPath(), name & ".jpg")))
+            Dim img = CType(tile.Image, Bitmap)
+            Assert.True(IsDark(img.GetPixel(img.Width \ 2, img.Height \ 2)))
+        End Using
+    End Sub
 End Class
