@@ -121,4 +121,15 @@ Public Class DesignerTests
             Assert.Equal(1.0F, d.ScaleFactor)
         End Using
     End Sub
+    <Fact>
+    Public Sub TheDrawingAreaFillsTheDesigner()
+        Using f As New Form With {.ClientSize = New Size(892, 673)}
+            Dim d = Designer(f)
+            f.Show()
+            Application.DoEvents()
+            Dim area = d.Controls.Find("pnlMain", True)(0)
+            ' the scroll bars take 17 px on the right and at the bottom, the cell's margins 3 px on each side
+            Assert.Equal(New Size(869, 650), area.Size)
+        End Using
+    End Sub
 End Class
