@@ -435,22 +435,6 @@ Partial Class P04
         Me.LogicalLabel106.TabIndex = 6
         Me.LogicalLabel106.Text = "Volume utile del vaso di espansione aperto"
         '
-        'P04_dVA_VolVero
-        '
-        Me.P04_dVA_VolVero.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.P04_dVA_VolVero.Font = New System.Drawing.Font("Segoe UI", 10.0!)
-        Me.P04_dVA_VolVero.Location = New System.Drawing.Point(12, 130)
-        Me.P04_dVA_VolVero.Name = "P04_dVA_VolVero"
-        Me.P04_dVA_VolVero.Size = New System.Drawing.Size(90, 25)
-        Me.P04_dVA_VolVero.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
-        Me.P04_dVA_VolVero.TabIndex = 3
-        Me.P04_dVA_VolVero.Text = "7"
-        Me.P04_dVA_VolVero.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.P04_dVA_VolVero.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Vuoto
-        Me.P04_dVA_VolVero.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
-        Me.P04_dVA_VolVero.ValoreMaxValidazione = 0.0R
-        Me.P04_dVA_VolVero.ValoreMinValidazione = 0.0R
-        '
         'P04_dVA_VolVA
         '
         Me.P04_dVA_VolVA.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
@@ -467,6 +451,22 @@ Partial Class P04
         Me.P04_dVA_VolVA.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
         Me.P04_dVA_VolVA.ValoreMaxValidazione = 0.0R
         Me.P04_dVA_VolVA.ValoreMinValidazione = 0.0R
+        '
+        'P04_dVA_VolVero
+        '
+        Me.P04_dVA_VolVero.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.P04_dVA_VolVero.Font = New System.Drawing.Font("Segoe UI", 10.0!)
+        Me.P04_dVA_VolVero.Location = New System.Drawing.Point(12, 130)
+        Me.P04_dVA_VolVero.Name = "P04_dVA_VolVero"
+        Me.P04_dVA_VolVero.Size = New System.Drawing.Size(90, 25)
+        Me.P04_dVA_VolVero.StileNumerico = RensaTra.Controlli.StileTestoNumerico.Standard
+        Me.P04_dVA_VolVero.TabIndex = 3
+        Me.P04_dVA_VolVero.Text = "7"
+        Me.P04_dVA_VolVero.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.P04_dVA_VolVero.TipoArrotondamento = RensaTra.Controlli.TipoArrotondamento.Vuoto
+        Me.P04_dVA_VolVero.TipoInputTestuale = RensaTra.Controlli.TipoInputTesto.Numerico
+        Me.P04_dVA_VolVero.ValoreMaxValidazione = 0.0R
+        Me.P04_dVA_VolVero.ValoreMinValidazione = 0.0R
         '
         'LogicalLabel107
         '

@@ -116,7 +116,7 @@ Public Class INAILTests
         Dim inail = cl_inail.IstanzaINAIL
         For Each pagina In {
             ({"P04", "[{""P04_selVaso"":""002"",""P04_VC_PresPT"":""3"",""P04_VC_CapTot"":""100"",""P04_VC_Fabbricante"":""Alfa""},{""P04_selVaso"":""001"",""P04_VC_PresPT"":""9"",""P04_VC_CapTot"":""900"",""P04_VC_Fabbricante"":""Aperto""}]"}),
-            ({"P05", "[{""P05_PresTarga"":""0.5"",""P05_Cap_Vasi"":""800"",""P05_VC_Fabbricante"":""Beta""},{""P05_PresTarga"":""1"",""P05_Cap_Vasi"":""40"",""P05_VC_Fabbricante"":""Piccolo""}]"}),
+            ({"P05", "[{""P05_PresTarga"":""0,5"",""P05_Cap_Vasi"":""800"",""P05_VC_Fabbricante"":""Beta""},{""P05_PresTarga"":""1"",""P05_Cap_Vasi"":""40"",""P05_VC_Fabbricante"":""Piccolo""}]"}),
             ({"P06", "{""P06_Matricola"":""M-1""}"})}
             inail.tipo = pagina(0)
             inail.dati = pagina(1)

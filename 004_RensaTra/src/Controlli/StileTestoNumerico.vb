@@ -8,21 +8,23 @@ Namespace Controlli
         Normale
         Nessuno
         Decimale
-        Generale
+        ' The names appended below take the value of the style their name means: Normale (thousands separator),
+        ' Decimale (none: integers, codes, plain decimals) or Nessuno (no fixed decimals: general, free, text, lists).
+        Generale = Nessuno
         ' Names part 008 uses: NumeroStandardItaliano is Normale ("1.234,50"); the two without thousands separator are Decimale.
         NumeroStandardItaliano = Normale
         SenzaSeparatoreMigliaia = Decimale
         Numero_senza_separatore_migliaia = Decimale
-        Valuta = Generale + 1
-        NonCambiare
-        Intero
-        Numerico
-        Numerico_NoNeg
-        Testo
-        Stringa
-        SoloPositivo
+        Valuta = Normale
+        NonCambiare = Nessuno
+        Intero = Decimale
+        Numerico = Normale
+        Numerico_NoNeg = Normale
+        Testo = Nessuno
+        Stringa = Nessuno
+        SoloPositivo = Normale
         None = Nessuno
-        PositivoConVirgola = 20
+        PositivoConVirgola = Normale
         ' Names part 009 uses: Reale is Normale, PositivoEuropeo is SoloPositivo, NoNumerico is Testo.
         Reale = Normale
         PositivoEuropeo = SoloPositivo
@@ -35,32 +37,32 @@ Namespace Controlli
         senzaSeparatore = Decimale
         Libero_con_separatore_delle_migliaia = Normale
         Testuale = Testo
-        Float = SoloPositivo + 1
-        Generico
-        Lista
-        Non_Definito
-        Qualsiasi
-        Standard
-        SystemDefault
+        Float = Nessuno
+        Generico = Nessuno
+        Lista = Nessuno
+        Non_Definito = Nessuno
+        Qualsiasi = Nessuno
+        Standard = Normale
+        SystemDefault = Nessuno
         ' Part 033: Numero is Normale
         Numero = Normale
         ' named by part 016 (IG)
-        StandardInternaevlarix = 19
+        StandardInternaevlarix = Normale
         ' named by part 012: NumeroDecimale is Decimale, NessunoStile is Nessuno
         NumeroDecimale = Decimale
         NessunoStile = Nessuno
-        PercentoNessuno = 21
-        ' named by part 019 (INAIL); LogicalTextBox shows them as Decimale
-        PartiteDecimali = 22
-        Senza_separatore_decimale = 23
+        PercentoNessuno = Nessuno
+        ' named by part 019 (INAIL)
+        PartiteDecimali = Decimale
+        Senza_separatore_decimale = Decimale
         ' named by part 021 (a box of the tax-bonus panels)
-        Scientifico = 24
+        Scientifico = Nessuno
         ' named by part 021 (the cost boxes of the tax-bonus works)
-        [Double] = 25
+        [Double] = Nessuno
         ' named by part 021 (the Cip box of the structure panel): a whole number, as Intero
         IntegerCustom = Intero
         ' named by part 021 (the thermal-bridge window's boxes)
-        Smart = 26
+        Smart = Nessuno
     End Enum
 
 End Namespace
