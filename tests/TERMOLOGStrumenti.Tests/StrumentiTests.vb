@@ -102,12 +102,20 @@ Public Class StrumentiTests
     <Fact> Sub Griglia_esportata_in_Excel_e_riletta()
         Dim g As New Syncfusion.Windows.Forms.Grid.GridControl
         g.ColCount = 2 : g.RowCount = 2
-        g(1, 1).Text = "Parete" : g(1, 2).Text = "0.35"
+        g(1, 1).Text = "Parete" : g(1, 2).Text = "0,35"
         Dim x = Path.Combine(Cartella(), "g.xlsx")
         Griglia.GridToExcel(g, x, Syncfusion.GridExcelConverter.ConverterOptions.Default)
         Dim letta As New Syncfusion.Windows.Forms.Grid.GridControl
         Call New Syncfusion.GridExcelConverter.GridExcelConverterControl().ExcelToGrid(x, letta.Model)
         Assert.Equal("Parete", letta(1, 1).Text)
         Assert.Equal(0.35, Double.Parse(letta(1, 2).Text, Globalization.CultureInfo.CurrentCulture), 3)
+    End Sub
+
+    ' The demo notice and the start wizard's questions are the messages their callers show, not the resource's placeholder.
+    <Fact> Sub Avviso_demo_e_domande_del_wizard_hanno_il_loro_testo()
+        Assert.Contains("DEMO", Programma.StringaDemo())
+        Dim domande = [Enum].GetValues(GetType(Wizard.TipoIntervento)).Cast(Of Wizard.TipoIntervento).SelectMany(Function(i) Wizard.clDomande.DomandePerIntervento(i))
+        Assert.NotEmpty(domande)
+        Assert.DoesNotContain(domande, Function(d) Wizard.clDomande.DomandaToString(d) = "String")
     End Sub
 End Class
