@@ -70,7 +70,13 @@ Namespace Syncfusion.GridExcelConverter
                 Dim cols As Integer = used.LastColumn().ColumnNumber()
                 For r As Integer = 1 To rows
                     For c As Integer = 1 To cols
-                        model(r, c).Text = ws.Cell(r, c).GetFormattedString()
+                        Dim cella = ws.Cell(r, c)
+                        ' A number of the General format as Excel shows it, in the user's culture (ClosedXML writes it invariant).
+                        If cella.DataType = ClosedXML.Excel.XLDataType.Number AndAlso cella.Style.NumberFormat.NumberFormatId = 0 AndAlso cella.Style.NumberFormat.Format = "" Then
+                            model(r, c).Text = cella.GetDouble().ToString(Globalization.CultureInfo.CurrentCulture)
+                        Else
+                            model(r, c).Text = cella.GetFormattedString()
+                        End If
                     Next
                 Next
                 model.ColCount = cols
