@@ -4,6 +4,8 @@ set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Termolog.slnx -c Debug -nologo -v q -m || exit 1
+# The programs run in the Italian culture (decimal comma, day/month dates), which Mono takes from LANG: so do their tests.
+unset LC_ALL; export LANG=it_IT.UTF-8
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 passed=0; failed=0; skipped=0; status=0
 for proj in tests/*/*.vbproj tests/*/*.csproj; do
