@@ -54,6 +54,36 @@ Public Class INAILTests
         Chiudi(f)
     End Sub
 
+    ' The group page's closed vessel (P04): water content, mean temperature and pressures typed on the page reach the
+    ' vessel window (1000 l at 80 °C, 1.5 bar, valve at 3 bar: 74.8 l), and its result stays in the page's data.
+    <Fact>
+    Public Sub VasoChiusoDallaPaginaDelGruppo()
+        Dim f = NuovaPratica()
+        Dim pagina = CType(f.GetType().GetField("p04", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), Control)
+        ' each box typed in and left, where it shows its number in its style
+        For Each campo In {({"P04_Cont_Acqua", "1000"}), ({"P04_DSTtemp", "80"}), ({"P04_VC_PresP1", "1,5"}), ({"P04_VC_PresTar", "3"})}
+            Dim box = Ctl(Of Control)(f, campo(0))
+            box.Text = campo(1)
+            GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+        Next
+        Dim volume = ""
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each d In Application.OpenForms.OfType(Of frmDimVasoChiuso).ToList()
+                                       volume = CType(d.GetType().GetProperty("txtVolVaso", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(d), TextBox).Text
+                                       d.AcceptButton.PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            ' the button's click (PerformClick does nothing while the page's tab is not the one shown)
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl(Of Button)(pagina, "ButtonX1"), {EventArgs.Empty})
+        End Using
+        Assert.Equal("74,8", volume)
+        f.Registra()
+        Assert.Contains("""P04_buf_dVolVaso"":""74.8""", cl_inail.IstanzaINAIL.ReadTable("P04"))
+        Chiudi(f)
+    End Sub
+
     ' The open expansion vessel: 1000 l of water at 100 °C expand by 4.21 %, so the vessel takes 42.1 l;
     ' OK writes the chosen capacity and the water content back to the page's data.
     <Fact>

@@ -8,8 +8,9 @@ Namespace Controlli
         Normale
         Nessuno
         Decimale
-        ' The names appended below take the value of the style their name means: Normale (thousands separator),
-        ' Decimale (none: integers, codes, plain decimals) or Nessuno (no fixed decimals: general, free, text, lists).
+        ' The names appended below take the value of the style their name means: Normale (thousands separator: currency),
+        ' Decimale (plain numbers with their decimals, integers, codes: their pages read the text back with only the comma
+        ' turned into a point) or Nessuno (no fixed decimals: general, free, text, lists).
         Generale = Nessuno
         ' Names part 008 uses: NumeroStandardItaliano is Normale ("1.234,50"); the two without thousands separator are Decimale.
         NumeroStandardItaliano = Normale
@@ -18,13 +19,13 @@ Namespace Controlli
         Valuta = Normale
         NonCambiare = Nessuno
         Intero = Decimale
-        Numerico = Normale
-        Numerico_NoNeg = Normale
+        Numerico = Decimale
+        Numerico_NoNeg = Decimale
         Testo = Nessuno
         Stringa = Nessuno
-        SoloPositivo = Normale
+        SoloPositivo = Decimale
         None = Nessuno
-        PositivoConVirgola = Normale
+        PositivoConVirgola = Decimale
         ' Names part 009 uses: Reale is Normale, PositivoEuropeo is SoloPositivo, NoNumerico is Testo.
         Reale = Normale
         PositivoEuropeo = SoloPositivo
@@ -42,12 +43,12 @@ Namespace Controlli
         Lista = Nessuno
         Non_Definito = Nessuno
         Qualsiasi = Nessuno
-        Standard = Normale
+        Standard = Decimale
         SystemDefault = Nessuno
         ' Part 033: Numero is Normale
         Numero = Normale
         ' named by part 016 (IG)
-        StandardInternaevlarix = Normale
+        StandardInternaevlarix = Decimale
         ' named by part 012: NumeroDecimale is Decimale, NessunoStile is Nessuno
         NumeroDecimale = Decimale
         NessunoStile = Nessuno
