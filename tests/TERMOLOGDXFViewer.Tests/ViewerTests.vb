@@ -94,14 +94,16 @@ Public Class ViewerTests
             Dim flow = v.Controls.Find("FlowLayoutPanel1", True)(0)
             ' The tiles come from a background worker; their previews are then drawn on a thread that saves each one
             ' in the temp folder and sets it on the file's tile.
+            Dim jpg = Path.Combine(Path.GetTempPath(), name & ".jpg")
             Dim tile As RadioButton = Nothing, until = Now.AddSeconds(20)
-            Do While tile Is Nothing AndAlso Now < until
+            Do While (tile Is Nothing OrElse Not File.Exists(jpg)) AndAlso Now < until
                 Application.DoEvents()
+                Threading.Thread.Sleep(50)
                 tile = flow.Controls.Cast(Of Control).SelectMany(Function(p) p.Controls.OfType(Of RadioButton)).FirstOrDefault()
             Loop
-            v.attendiAnteprime()
+            Threading.Thread.Sleep(500)
             Application.DoEvents()
-            Assert.True(File.Exists(Path.Combine(Path.GetTempPath(), name & ".jpg")))
+            Assert.True(File.Exists(jpg))
             Dim img = CType(tile.Image, Bitmap)
             Assert.True(IsDark(img.GetPixel(img.Width \ 2, img.Height \ 2)))
         End Using
