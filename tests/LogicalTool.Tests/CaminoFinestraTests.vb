@@ -6,7 +6,7 @@ Imports Xunit
 Public Class CaminoFinestraTests
 
     ' Print from the window: on the Stampa page the description typed there and the power computed from the
-    ' values typed on the Calcolo page go into the declaration template's «Asseverazione» group when its button is pressed;
+    ' values typed on the Calcolo page go into the shipped declaration template's «Asseverazione» group when its button is pressed;
     ' the technician picked there is a contact saved in the archive (the contact editor's save), read back for the print.
     <Fact>
     Public Sub Asseverazione_dalla_pagina_Stampa()
@@ -17,14 +17,9 @@ Public Class CaminoFinestraTests
         tecnico.IDtitolo = TERMOLOG.Archivi.ArchivioGenerale.DAAnagrafica.InsertNewAppellativo(TERMOLOG.Strumenti.Programma.Nome_db(), "Ingegnere", "Ing.")
         Assert.True(tecnico.WriteOnDBSqlce() AndAlso tecnico.ID > 0, "contact not saved")
 
-        Dim tpl = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Asseverazione_camino_aperto.doc")
-        Directory.CreateDirectory(Path.GetDirectoryName(tpl))
-        Dim d As New WordDocument()
-        Dim p = d.AddSection().AddParagraph()
-        For Each campo In {"TableStart:Asseverazione", "DatiStudio", "DatiStudio_CF", "Descrizione", "Aperto_Chiuso", "Potenza_focolare", "TableEnd:Asseverazione"}
-            p.AppendField(campo, Syncfusion.DocIO.FieldType.FieldMergeField)
-        Next
-        d.Save(tpl)
+        ' the shipped template, copied into the user's Templates folder as the README's start steps do
+        Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates())
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Asseverazione_camino_aperto.doc"), Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Asseverazione_camino_aperto.doc"), True)
         Dim out = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "Asseverazione_camino_aperto.doc")
         If File.Exists(out) Then File.Delete(out)
 

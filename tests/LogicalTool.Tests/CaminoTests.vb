@@ -43,17 +43,12 @@ Public Class CaminoTests
         End Using
     End Sub
 
-    ' Print: the report template's «camino» group is filled with the computed power.
+    ' Print: the shipped report template's «camino» group is filled with the computed power.
     <Fact>
     Public Sub Stampa_relazione_dal_modello()
-        Dim tpl = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione camino.doc")
-        Directory.CreateDirectory(Path.GetDirectoryName(tpl))
-        Dim d As New WordDocument()
-        Dim p = d.AddSection().AddParagraph()
-        p.AppendField("TableStart:camino", Syncfusion.DocIO.FieldType.FieldMergeField)
-        p.AppendField("PotenzakW", Syncfusion.DocIO.FieldType.FieldMergeField)
-        p.AppendField("TableEnd:camino", Syncfusion.DocIO.FieldType.FieldMergeField)
-        d.Save(tpl)
+        ' the shipped template, copied into the user's Templates folder as the README's start steps do
+        Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates())
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates", "Relazione camino.doc"), Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Templates(), "Relazione camino.doc"), True)
         With clCamino.CalcoloPotenza
             .Altezza = 10 : .AreaCanna = 700 : .Curve = 0 : .Lunghezza = 0 : .AltitudineSlm = 0
             .Calcola()
