@@ -28,12 +28,32 @@ Namespace TXTextControl
                         End If
                     ElseIf TypeOf el Is W.Table Then
                         Dim start = tc.TextLength
-                        Dim rows = el.Elements(Of W.TableRow)().Select(Function(r) String.Join(vbTab, r.Elements(Of W.TableCell)().Select(Function(c) String.Join(" ", c.Elements(Of W.Paragraph)().Select(Function(p) p.InnerText))))).ToList()
-                        Dim text = String.Join(vbLf, rows)
+                        ' the cells' text, and where in it each MERGEFIELD of a cell stands
+                        Dim sb As New System.Text.StringBuilder()
+                        Dim campi As New List(Of KeyValuePair(Of Integer, W.SimpleField))
+                        For Each r In el.Elements(Of W.TableRow)()
+                            If sb.Length > 0 Then sb.Append(vbLf)
+                            Dim cells = r.Elements(Of W.TableCell)().ToList()
+                            For ci = 0 To cells.Count - 1
+                                If ci > 0 Then sb.Append(vbTab)
+                                Dim ps = cells(ci).Elements(Of W.Paragraph)().ToList()
+                                For pi = 0 To ps.Count - 1
+                                    If pi > 0 Then sb.Append(" ")
+                                    For Each ch In ps(pi).ChildElements
+                                        If TypeOf ch Is W.SimpleField Then campi.Add(New KeyValuePair(Of Integer, W.SimpleField)(sb.Length, CType(ch, W.SimpleField)))
+                                        sb.Append(ch.InnerText)
+                                    Next
+                                Next
+                            Next
+                        Next
+                        Dim text = sb.ToString()
                         Append(tc, text, Nothing, System.Drawing.Color.Empty)
                         Dim t As New Table(tc, start, text.Length, tc.TableList.Count + 10)
                         tc.TableList.Add(t)
                         tc.TrackItem(t)
+                        For Each c In campi
+                            AddField(tc, c.Value.Instruction?.Value, start + c.Key, c.Value.InnerText.Length, tc.Font, System.Drawing.Color.Empty, settings)
+                        Next
                         If i < els.Count - 1 Then Append(tc, vbLf, Nothing, System.Drawing.Color.Empty)
                     ElseIf TypeOf el Is W.SectionProperties Then
                         tc.SectionList.Last().Format.Landscape = IsLandscape(CType(el, W.SectionProperties))
@@ -90,7 +110,16 @@ Namespace TXTextControl
         Private Shared Sub ReadParagraph(tc As TextControl, xp As W.Paragraph, settings As LoadSettings)
             Dim paraStart = tc.TextLength
             Dim inField = False, inResult = False, code As New System.Text.StringBuilder(), fieldStart = 0
-            For Each r In xp.Descendants(Of W.Run)().ToList()
+            ' runs and simple fields (w:fldSimple) in document order; a simple field's own runs are its shown text
+            For Each el In xp.Descendants().Where(Function(x) (TypeOf x Is W.Run AndAlso Not x.Ancestors(Of W.SimpleField)().Any()) OrElse TypeOf x Is W.SimpleField).ToList()
+                If TypeOf el Is W.SimpleField Then
+                    Dim sf = CType(el, W.SimpleField)
+                    Dim s = tc.TextLength
+                    Append(tc, sf.InnerText, tc.Font, System.Drawing.Color.Empty)
+                    AddField(tc, sf.Instruction?.Value, s, tc.TextLength - s, tc.Font, System.Drawing.Color.Empty, settings)
+                    Continue For
+                End If
+                Dim r = CType(el, W.Run)
                 Dim rp = r.RunProperties
                 Dim font = FontOf(rp, tc.Font)
                 Dim col = ColorOf(rp)
@@ -118,11 +147,6 @@ Namespace TXTextControl
                         Append(tc, If(bt IsNot Nothing AndAlso bt.Value = W.BreakValues.Page, vbFormFeed, vbVerticalTab), font, col)
                     End If
                 Next
-            Next
-            For Each sf In xp.Elements(Of W.SimpleField)()
-                Dim s = tc.TextLength
-                Append(tc, sf.InnerText, tc.Font, System.Drawing.Color.Empty)
-                AddField(tc, sf.Instruction?.Value, s, tc.TextLength - s, tc.Font, System.Drawing.Color.Empty, settings)
             Next
             Dim jc = xp.ParagraphProperties?.Justification?.Val
             If jc IsNot Nothing AndAlso tc.TextLength > paraStart Then

@@ -9,6 +9,7 @@ Namespace TXTextControl
 
         ' Adds count empty rows before or after the row holding the input position (the last row when it is outside the table).
         Public Function Add(position As TableAddPosition, count As Integer) As Boolean
+            If count <= 0 Then Return True
             Dim g = table.Grid()
             Dim tc = table.Owner
             Dim row = table.Owner.TextRange(table.Start, tc.SelectionStart - table.Start).Count(Function(c) c = ChrW(10))
