@@ -95,22 +95,27 @@ Public Class FormsTests
         Assert.Equal("Pilastro nord", TERMOLOG.Archivi.Globale.ilPonte.Nome)
         Assert.Equal(TERMOLOG.Archivi.PontiTermici.E_ARCHETIPO_PONTE_TERMICO.Parete_con_pilastro, TERMOLOG.Archivi.Globale.ilPonte.Archetipo)
     End Sub
-    ' report: the calculation report from its Word template in the user's templates folder, its fields filled from the bridge
+    ' report: the calculation report from its shipped Word template in the user's templates folder, its fields and tables filled from the bridge
     <Fact>
     Public Sub ReportFromTemplate()
-        Dim t As New Syncfusion.DocIO.DLS.WordDocument
-        Dim par = t.AddSection().AddParagraph()
-        par.AppendText("Ponte: ")
-        par.AppendField("DESCRIZIONEEDIFICIO", Syncfusion.DocIO.FieldType.FieldMergeField)
         Dim ponte As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM With {.Note = "Pilastro d'angolo"}
-        ' the template of the bridge's mould-check kind (classes of concentration for a new bridge)
-        t.Save(IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates()).FullName, "FEM_ponte_classiConcentrazione.docx"), Syncfusion.DocIO.FormatType.Docx)
+        ponte.Poligoni.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono With {.Codice = "M1"})
+        ponte.Poligoni(0).Materiale.Nome = "Laterizio"
+        ponte.Poligoni(0).Materiale.Lambda = 0.25
+        ' the shipped templates, copied into the user's Templates folder as the README's start steps do (a new bridge's
+        ' mould check is by classes of concentration: FEM_ponte_classiConcentrazione.docx)
+        Dim modelli = IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates()).FullName
+        For Each modello In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates"), "FEM_ponte*.docx")
+            IO.File.Copy(modello, IO.Path.Combine(modelli, IO.Path.GetFileName(modello)), True)
+        Next
         Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
         Using tx As New TXTextControl.TextControl
             tx.CreateControl()
             Dim relazione = New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Stampa().Stampa(tx, cartella, ponte)
             Assert.True(IO.File.Exists(relazione))
-            Assert.Contains("Ponte: Pilastro d'angolo", tx.Text)
+            Assert.Contains("Descrizione: Pilastro d'angolo", tx.Text)
+            ' the materials table: the polygon's row under the header
+            Assert.Contains("M1" & vbTab & "Laterizio" & vbTab & (0.25).ToString("N3"), tx.Text)
         End Using
     End Sub
 End Class
