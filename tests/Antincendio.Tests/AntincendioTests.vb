@@ -34,8 +34,7 @@ Public Class PraticaAntincendioTests
     <Fact>
     Public Sub NuovaPratica_CompilataERiletta()
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pratica_" & Guid.NewGuid().ToString("N"))).FullName
-        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi())
-        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        PrototipoInstallato()
 
         Antincendio.clPratica.Nuovo()
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
@@ -77,18 +76,11 @@ Public Class PraticaAntincendioTests
         Assert.Equal(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60, carico.ClasseREI)
     End Sub
 
-    ' The fire-load report is written from its template with the computed values in its fields.
+    ' The fire-load report is written from its shipped template with the computed values in its fields and table.
     <Fact>
     Public Sub CaricoIncendio_RelazioneScritta()
         Dim carico = CaricoDiProva()
-        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Antincendio())
-        Using modello As New TXTextControl.TextControl
-            modello.CreateControl()
-            modello.Text = "Carico di incendio specifico di progetto: "
-            modello.Select(modello.Text.Length, 0)
-            modello.ApplicationFields.Add(New TXTextControl.ApplicationField("MERGEFIELD", "qfd", New String() {"qfd"}) With {.Text = "qfd"})
-            modello.Save(IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Antincendio(), "carico_incendio.doc"), TXTextControl.StreamType.WordprocessingML)
-        End Using
+        ModelliInstallati()
 
         Dim relazione As String = Antincendio.LoggerAntincendio.LoggerAntincendio.CompilaCaricoIncendio(carico)
 
@@ -96,7 +88,9 @@ Public Class PraticaAntincendioTests
         Using letta As New TXTextControl.TextControl
             letta.CreateControl()
             letta.Load(relazione, TXTextControl.StreamType.All)
-            Assert.Contains(carico.qf_d.ToString("N2"), letta.Text)
+            Assert.Contains("qf,d [MJ/m²]: " & carico.qf_d.ToString("N2"), letta.Text)
+            ' the materials table: the wood's row under the header
+            Assert.Contains("Legno" & vbTab & "Kg" & vbTab & (50000).ToString("N2") & vbTab & (17.5).ToString("N2"), letta.Text)
         End Using
     End Sub
 
@@ -105,7 +99,7 @@ Public Class PraticaAntincendioTests
     <Fact>
     Public Sub PagineDelleSezioni_SiApronoSullaPratica()
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_sezioni_" & Guid.NewGuid().ToString("N"))).FullName
-        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        PrototipoInstallato()
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
         Dim errori As New List(Of String)
         For Each att In {TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_75}
@@ -141,7 +135,7 @@ Public Class PraticaAntincendioTests
     <Fact>
     Public Sub PannelliDeiModuli_SiApronoEdRegistrano()
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pin_" & Guid.NewGuid().ToString("N"))).FullName
-        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        PrototipoInstallato()
         Antincendio.clPratica.Nuovo()
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
         Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
@@ -164,10 +158,54 @@ Public Class PraticaAntincendioTests
         Assert.Empty(errori)
     End Sub
 
+    ' A PIN form of a new case (the transfer, PIN 7): what is typed on its panel is printed into the shipped PDF form
+    ' (the panel's own print, as its print button calls it).
+    <Fact>
+    Public Sub ModuloPIN7_StampatoConIDatiScritti()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pin7_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        ModelliInstallati()
+        Antincendio.clPratica.Nuovo()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Antincendio.clPratica.Archivio.Pratica.WriteOnDB()
+        Dim pdf As String
+        Using f As New Form With {.Size = New Size(1200, 800)}, pannello As New Antincendio.ctrPIN7
+            f.Controls.Add(pannello)
+            f.Show()
+            pannello.New_Load()
+            pannello.Controls.Find("Attivita_Comune", True)(0).Text = "Bologna"
+            pannello.Controls.Find("Sottoscritto_Cognome", True)(0).Text = "Rossi"
+            pannello.Controlla()
+            pannello.Registra()
+            pdf = pannello.StampaPIN()
+            f.Close()
+        End Using
+        Assert.True(IO.File.Exists(pdf), "no form")
+        Using doc = UglyToad.PdfPig.PdfDocument.Open(pdf)
+            Assert.Contains("Bologna", doc.GetPage(1).Text)
+            Assert.Contains("Rossi", doc.GetPage(1).Text)
+        End Using
+    End Sub
+
+    ' The prototype of the case database as the README's start steps put it in the user's archive folder.
+    Private Shared Sub PrototipoInstallato()
+        Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(prototipo))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "RelazioneAntx.sdf"), prototipo, True)
+    End Sub
+
+    ' The shipped print templates as the README's start steps put them in the user's fire-safety folder.
+    Private Shared Sub ModelliInstallati()
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Antincendio())
+        For Each modello In IO.Directory.GetFiles(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Antincendio"))
+            IO.File.Copy(modello, IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Antincendio(), IO.Path.GetFileName(modello)), True)
+        Next
+    End Sub
+
     Private Shared Function CaricoDiProva() As TERMOLOG.Archivi.Antincendio.CaricoIncendio
         TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_carico_" & Guid.NewGuid().ToString("N"))).FullName
-        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi())
-        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        PrototipoInstallato()
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
 
         Dim legno As New TERMOLOG.Archivi.Antincendio.Materiale With {.Nome = "Legno", .UM = TERMOLOG.Archivi.Antincendio.Materiale.UM_MATERIALE.Kg, .PotereCalorifico = 17.5, .Frattile = 1}
