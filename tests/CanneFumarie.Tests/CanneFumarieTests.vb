@@ -53,6 +53,41 @@ Public Class CanneFumarieTests
         End Using
     End Sub
 
+    ' The calculation with the shipped fuel table (the README's start steps copy it where the program reads it): a 24 kW
+    ' methane boiler (flue gas 12 g/s at 140 °C, CO2 8 %) on a 10 m, 160 mm chimney, air at 15 °C, gives the chimney's draught
+    ' and the flue gas's velocity; by hand, at the mean temperature Tm: w = m / (rho A), rho = pL / (R Tm), R = 288 (1 + fR sCO2),
+    ' and the draught pH = H g (rhoL - rho) (here w 0.68 m/s, pH 25.5 Pa).
+    <Fact>
+    Public Sub Calcolo_con_i_combustibili_dà_tiraggio_e_velocità()
+        Dim combustibili = frmMAIN.FileCombustibili().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(combustibili))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "combustibili"), combustibili, True)
+        Try
+            Using f = NuovaFinestra()
+                Dim g = Globale.ilProgettoCanna.Generatori(0)
+                g.Combustibile = GeneratoreCanne.E_COMBUSTIBILE.METANO
+                g.mw_max = 0.012 : g.Tw_max = 140 : g.sCO2_max = 8 : g.kf = 2
+                g.CanaleFumo.diametroIdraulicoInterno = 130 : g.CanaleFumo.diametroIdraulicoEsterno = 140 : g.CanaleFumo.L = 1 : g.CanaleFumo.H = 1 : g.CanaleFumo.r = 1 : g.CanaleFumo.Rt = 0.1
+                g.CaminoFumo.diametroIdraulicoInterno = 160 : g.CaminoFumo.diametroIdraulicoEsterno = 170 : g.CaminoFumo.L = 10 : g.CaminoFumo.H = 10 : g.CaminoFumo.r = 1 : g.CaminoFumo.Rt = 0.1
+                Globale.ilProgettoCanna.DatiAmbiente.T1 = 15
+                Dim r = CType(Chiama(f, "calcolaCamino"), List(Of cl_calcola_risultati))
+                ' the chimney's pair (flue pipe first, chimney second) of the first case; Tm in °C
+                Dim camino = r(1)
+                ' natural gas's flue gas at 8 % CO2 is a little lighter than air: R about 297 J/kgK
+                Assert.InRange(camino.R, 290.0, 300.0)
+                Dim rho = camino.PL / (camino.R * (camino.Tm + 273.15))
+                Dim w = 0.012 / (rho * Math.PI * 0.08 ^ 2)
+                Assert.InRange(camino.wm, 0.95 * w, 1.05 * w)
+                Dim pH = 10 * 9.81 * (camino.PL / (288 * 288.15) - rho)
+                Assert.InRange(camino.PH, 0.95 * pH, 1.05 * pH)
+                Assert.True(camino.PZ > 0)
+            End Using
+        Finally
+            ' the other tests' projects have no chimney geometry (their calculation would not converge with the fuels read)
+            File.Delete(combustibili)
+        End Try
+    End Sub
+
     ' Outside air pressure falls with the altitude: pL = 97000 Pa * e^(-g z / (R T)).
     <Fact>
     Public Sub Pressione_aria_cala_con_la_quota()
