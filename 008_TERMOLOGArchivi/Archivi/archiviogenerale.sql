@@ -789,3 +789,52 @@ CREATE TABLE [Combustibili] (
   [Cloud] bit,
   [sync] bit
 );
+
+-- Radiators: Caloriferi with the columns that 008's clRadiatore (readDataFromRecord, writeOnDB) and clCollezioneRadiatori
+-- name against it, which the plant program's radiator archive (frmView on e_TABELLA.radiatori) lists and picks from. No
+-- rows: a radiator model is entered through that archive's "new" editor (frmArchivioRadiatori).
+CREATE TABLE [Caloriferi] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Marca] nvarchar(255),
+  [Modello] nvarchar(255),
+  [Tipo] nvarchar(255),
+  [a] float,
+  [b] float,
+  [c] float,
+  [d] float,
+  [Filettatura] nvarchar(255),
+  [Qn] float,
+  [n] float,
+  [certificato] nvarchar(255),
+  [Acqua] float,
+  [capitolato] nvarchar(255),
+  [peso] float,
+  [immagine] nvarchar(255),
+  [web] nvarchar(255),
+  [catalogo] nvarchar(255),
+  [gn] float,
+  [hn] float,
+  [TipoCorpo] nvarchar(255),
+  [Preferito] bit,
+  [dataModifica] datetime,
+  [Materiale] nvarchar(255),
+  [note] nvarchar(255),
+  [guid] nvarchar(255),
+  [costo] float,
+  [kv001] float,
+  [km] float,
+  [Csi] float,
+  [DTTest] float,
+  [Autore] nvarchar(255),
+  [Codice] nvarchar(255),
+  [Protetto] bit,
+  [Visibile] bit,
+  [Bloccato] bit,
+  [Programma] nvarchar(255),
+  [RicavatoDa] nvarchar(255),
+  [Cloud] bit,
+  [Percorso] nvarchar(255),
+  [PezzoUnico] bit,
+  [CodiceRipartitore] nvarchar(255),
+  [Tipo10200] int
+);

@@ -53,4 +53,49 @@ Public Class ImpiantiCalcoloTests
             Assert.Equal(tubo.istanzaCalcolo.PerditaTot, gen.istanzaCalcolo.PerditaTot)
         End Using
     End Sub
+
+    ' Editing a drawn radiator (the drawing's Modifica_Radiatore): the radiator archive opens on the archive's radiators
+    ' (Caloriferi), the model the user entered there (the archive editor's save) is picked, and the radiator takes its data.
+    <Fact>
+    Public Sub Radiatore_ModelloSceltoDallArchivio()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        ' the archive as the program's start copies it into the user's folder
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim modello As New clRadiatore With {.Marca = "Esempio", .Modello = "Alluminio 600", .Tipo = "600/80", .Qn = 120, .n = 1.32, .a = 600, .c = 80, .d = 95}
+        Dim id = modello.writeOnDB(Nothing, False)
+        Assert.True(id > 0, "model not saved")
+        Dim rad As New clRadiatore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.RADIATORE}
+        ' the user picks the model in the archive's tree and presses OK
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               Dim v = Application.OpenForms.OfType(Of frmView)().FirstOrDefault()
+                               If v Is Nothing Then Return
+                               Dim albero = FindAll(v).OfType(Of ctrAlberoElementi)().FirstOrDefault(Function(c) c.Visible)
+                               If albero Is Nothing Then Return
+                               albero.Seleziona(id)
+                               If albero.Id <> id Then Return
+                               t.Stop()
+                               CType(v.Controls.Find("btnOK", True)(0), DevComponents.DotNetBar.ButtonX).PerformClick()
+                           End Sub
+        t.Start()
+        Using f As New frmMainImpianti
+            GetType(frmMainImpianti).GetMethod("Ig1_Modifica_Radiatore", flags).Invoke(f, {rad})
+        End Using
+        t.Dispose()
+        Assert.Equal(id, rad.idDB)
+        Assert.Equal("Alluminio 600", rad.Modello)
+        Assert.Equal(120.0F, rad.Qn)
+        Assert.Equal(1.32F, rad.n)
+    End Sub
+
+    Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
+        For Each x As Control In c.Controls
+            Yield x
+            For Each y In FindAll(x)
+                Yield y
+            Next
+        Next
+    End Function
 End Class
