@@ -879,3 +879,52 @@ INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[D
 INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 90 SDR 11','90 x 8.2',2,90,73.6,8.2,0.007,0.007,'',2.012,1);
 INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 110 SDR 11','110 x 10',2,110,90,10,0.007,0.007,'',3,1);
 INSERT INTO [Tubi] ([IDProduttore],[IDSerie],[Nome],[Descrizione],[Materiale],[DiametroNominale],[DiametroInterno],[Spessore],[ScabrezzaNuovo],[ScabrezzaUsato],[Filettatura],[MassaMetro],[Visibile]) VALUES (0,16,'PE 125 SDR 11','125 x 11.4',2,125,102.2,11.4,0.007,0.007,'',3.885,1);
+
+-- Radiators: Caloriferi with the columns that 008's clRadiatore (readDataFromRecord, writeOnDB) and clCollezioneRadiatori
+-- name against it, which the plant program's radiator archive (frmView on e_TABELLA.radiatori) lists and picks from. No
+-- rows: a radiator model is entered through that archive's "new" editor (frmArchivioRadiatori).
+CREATE TABLE [Caloriferi] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Marca] nvarchar(255),
+  [Modello] nvarchar(255),
+  [Tipo] nvarchar(255),
+  [a] float,
+  [b] float,
+  [c] float,
+  [d] float,
+  [Filettatura] nvarchar(255),
+  [Qn] float,
+  [n] float,
+  [certificato] nvarchar(255),
+  [Acqua] float,
+  [capitolato] nvarchar(255),
+  [peso] float,
+  [immagine] nvarchar(255),
+  [web] nvarchar(255),
+  [catalogo] nvarchar(255),
+  [gn] float,
+  [hn] float,
+  [TipoCorpo] nvarchar(255),
+  [Preferito] bit,
+  [dataModifica] datetime,
+  [Materiale] nvarchar(255),
+  [note] nvarchar(255),
+  [guid] nvarchar(255),
+  [costo] float,
+  [kv001] float,
+  [km] float,
+  [Csi] float,
+  [DTTest] float,
+  [Autore] nvarchar(255),
+  [Codice] nvarchar(255),
+  [Protetto] bit,
+  [Visibile] bit,
+  [Bloccato] bit,
+  [Programma] nvarchar(255),
+  [RicavatoDa] nvarchar(255),
+  [Cloud] bit,
+  [Percorso] nvarchar(255),
+  [PezzoUnico] bit,
+  [CodiceRipartitore] nvarchar(255),
+  [Tipo10200] int
+);

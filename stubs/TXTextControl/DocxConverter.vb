@@ -108,7 +108,16 @@ Namespace TXTextControl
         Private Shared Sub ReadParagraph(tc As TextControl, xp As W.Paragraph, settings As LoadSettings)
             Dim paraStart = tc.TextLength
             Dim inField = False, inResult = False, code As New System.Text.StringBuilder(), fieldStart = 0
-            For Each r In xp.Descendants(Of W.Run)().ToList()
+            ' runs and simple fields (w:fldSimple) in document order; a simple field's own runs are its shown text
+            For Each el In xp.Descendants().Where(Function(x) (TypeOf x Is W.Run AndAlso Not x.Ancestors(Of W.SimpleField)().Any()) OrElse TypeOf x Is W.SimpleField).ToList()
+                If TypeOf el Is W.SimpleField Then
+                    Dim sf = CType(el, W.SimpleField)
+                    Dim s = tc.TextLength
+                    Append(tc, sf.InnerText, tc.Font, System.Drawing.Color.Empty)
+                    AddField(tc, sf.Instruction?.Value, s, tc.TextLength - s, tc.Font, System.Drawing.Color.Empty, settings)
+                    Continue For
+                End If
+                Dim r = CType(el, W.Run)
                 Dim rp = r.RunProperties
                 Dim font = FontOf(rp, tc.Font)
                 Dim col = ColorOf(rp)
@@ -136,11 +145,6 @@ Namespace TXTextControl
                         Append(tc, If(bt IsNot Nothing AndAlso bt.Value = W.BreakValues.Page, vbFormFeed, vbVerticalTab), font, col)
                     End If
                 Next
-            Next
-            For Each sf In xp.Elements(Of W.SimpleField)()
-                Dim s = tc.TextLength
-                Append(tc, sf.InnerText, tc.Font, System.Drawing.Color.Empty)
-                AddField(tc, sf.Instruction?.Value, s, tc.TextLength - s, tc.Font, System.Drawing.Color.Empty, settings)
             Next
             Dim jc = xp.ParagraphProperties?.Justification?.Val
             If jc IsNot Nothing AndAlso tc.TextLength > paraStart Then
