@@ -563,9 +563,9 @@ Namespace ElementiGrafici
             CURVA = 122
             Disperdente_chiuso_muro = E_PARETE ' the drawn wall (IG wall-room link), one kind with PARETE
             Disperdente_chiuso_su_terreno = 124
-            E_Muro_esterno = 125
+            E_Muro_esterno = E_PARETE ' the drawn wall a window is clicked on (IG hit tests), one kind with PARETE
             E_Pavimento_controterra = 126
-            E_Serramento_esterno = 127
+            E_Serramento_esterno = E_FINESTRA ' the window in a wall (IG hit test), one kind with FINESTRA
             E_Superficie_perimetrale_esterna = 128
             E_Tetto_orizzontale = 129
             EDIFICIO_CONTIGUO = 130

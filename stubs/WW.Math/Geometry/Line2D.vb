@@ -20,11 +20,11 @@ Namespace WW.Math.Geometry
             Return Origin + (WW.Math.Vector2D.DotProduct(p - Origin, Direction) / l2) * Direction
         End Function
 
-        ''' <summary>Signed distance of p: positive on the left of the direction.</summary>
+        ''' <summary>Distance of p from the line (never negative).</summary>
         Public Function GetDistance(p As WW.Math.Point2D) As Double
             Dim l = Direction.GetLength()
             If l = 0 Then Return (p - Origin).GetLength()
-            Return WW.Math.Vector2D.CrossProduct(Direction, p - Origin) / l
+            Return System.Math.Abs(WW.Math.Vector2D.CrossProduct(Direction, p - Origin)) / l
         End Function
 
         ''' <summary>Where the two lines cross; parallel tells when they never do (then False).</summary>
