@@ -173,4 +173,68 @@ Public Class SolareTests
             Assert.Equal("Appartamento", f.pEdificio.UnitàImmobiliari(0).Nome)
         End Using
     End Sub
+
+    ' The thermal window on a new project (behind its demo notice), its municipality in the archive with its monthly climate
+    ' (the municipality editor's save): three 2 m2 collectors, hot water only, the monthly need typed in and chosen as
+    ' the need ("Fabbisogno imposto" of cmbACS), then the calculation the ribbon's button runs.
+    Private Shared Function CalcoloTermicoConFabbisognoInserito(fabbisogno As Double) As TERMOLOG.Archivi.Solare.clSolare
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim milano As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = "Milano", .Nazione = "Italia", .Provincia = "MI", .LatitudineG = 45, .LatitudineM = 28,
+            .LongitudineG = 9, .LongitudineM = 11, .DataInizio = New Date(2010, 10, 15), .DataFine = New Date(2010, 4, 15)}
+        For m = 0 To 11
+            milano.Temperatura_MediaMensile_2013(m) = {1.7, 4.2, 9.2, 14, 17.9, 22.5, 25.1, 24.1, 20.4, 14, 7.9, 3.1}(m)
+            milano.Irradiazione_Diretta_H_2013(m) = {2, 4, 7, 10, 13, 15, 16, 13, 9, 5, 2, 2}(m)
+            milano.Irradiazione_Diffusa_H_2013(m) = {2, 3, 5, 7, 8, 9, 8, 7, 5, 4, 2, 2}(m)
+        Next
+        Assert.True(milano.WriteOnDBSqlCE(db))
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Dim campo = Function(f As Object, nome As String) f.GetType().GetProperty(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+        Try
+            Using f As New frmSolareTermico_11328_11300("*.slrx", TERMOLOG.Strumenti.Programma.Nome_db(), cartella, cartella)
+                f.Show()
+                Application.DoEvents()
+                Dim griglia = campo(f, "gridPannelli")
+                griglia.Item(1, 1).CellValue = 3
+                griglia.Item(1, 2).CellValue = 2
+                Dim acs = CType(campo(f, "CtrDatiAnnualiACS1"), ctrDatiAnnuali)
+                acs.Valori = Enumerable.Repeat(fabbisogno, 12).ToArray()
+                acs.New_Load()
+                CType(campo(f, "cmbACS"), ComboBox).SelectedIndex = 0
+                f.Calcola()
+                Return CType(campo(f, "pIstanzaSolare"), TERMOLOG.Archivi.Solare.clSolare)
+            End Using
+        Finally
+            t.Dispose()
+        End Try
+    End Function
+
+    ' The need typed in is the one the calculation uses (cmbACS had no item to choose it by).
+    <Fact>
+    Public Sub FabbisognoACSInseritoEntraNelCalcolo()
+        Dim s = CalcoloTermicoConFabbisognoInserito(1800)
+        Assert.True(s.FabbisognoImposto)
+        Assert.Equal(1800.0, s.Q_gn_w_out(1), 1)
+        Assert.Equal(1800.0, s.Q_gn_w_out(7), 1)
+    End Sub
+
+    ' With that need the collectors cover part of it every month, more in July than in January (the system type,
+    ' cmbTipoDiSistema, had no item, and with none the F-chart coefficients are all 0).
+    <Fact>
+    Public Sub FrazioneSolareDelFabbisognoInserito()
+        Dim s = CalcoloTermicoConFabbisognoInserito(1800)
+        For m = 1 To 12
+            Assert.True(s.FrazioneSolare_W(m) > 0, "month " & m)
+        Next
+        Assert.True(s.FrazioneSolare_W(7) > s.FrazioneSolare_W(1))
+        Assert.True(s.FrazioneSolare_W_TOTALE > 0)
+    End Sub
 End Class

@@ -536,6 +536,7 @@ Partial Class frmSolareTermico_11328_11300
         Me.chkCircolatoreAmbieneRiscaldato.Name = "chkCircolatoreAmbieneRiscaldato"
         Me.chkRicavaKboll.Name = "chkRicavaKboll"
         Me.cmbACS.Name = "cmbACS"
+        Me.cmbACS.Items.AddRange(New Object() {"Fabbisogno imposto", "Fabbisogno calcolato"})
         Me.cmbACS_Riscaldamento.Name = "cmbACS_Riscaldamento"
         Me.cmbCircolazione.Name = "cmbCircolazione"
         Me.cmbCollettore.Name = "cmbCollettore"
@@ -545,6 +546,7 @@ Partial Class frmSolareTermico_11328_11300
         Me.cmbNumFile.Name = "cmbNumFile"
         Me.cmbRISC.Name = "cmbRISC"
         Me.cmbTipoDiSistema.Name = "cmbTipoDiSistema"
+        Me.cmbTipoDiSistema.Items.AddRange(New Object() {"Con accumulo", "Senza accumulo"})
         Me.cmbUbicazioneAccumulo.Name = "cmbUbicazioneAccumulo"
         Me.gridPannelli.Name = "gridPannelli"
         Me.labelX1.Name = "labelX1"
