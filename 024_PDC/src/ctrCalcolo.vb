@@ -193,6 +193,8 @@ Public Class ctrCalcolo
 
             comune.RetrieveFromDb(frmMAIN.ilProgetto.Comune, TERMOLOG.Strumenti.Programma.Nome_db, Nothing)
         End If
+        ' The hourly engine and the hot-water sizing read the municipality from the fresh project.
+        TERMOLOG.Archivi.ClGlobal.prog.istanzaComune = comune
 
         Dim plusT_h As Double = 24
         Dim plusT_w As Double = 24

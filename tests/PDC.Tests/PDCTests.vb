@@ -123,4 +123,67 @@ Public Class PDCTests
             Assert.True(blu, "no cooling points")
         End Using
     End Sub
+
+    ' The hourly calculation the calculation tab runs behind its demo check (PreparaVariabiliGlobali, then Calcolo): two rooms,
+    ' each with a south wall and a window in it, the municipality in the archive (the municipality editor's save) with its
+    ' hourly climate imported. Each room gets an hourly heating need at 0 °C outside, and its chart is drawn for the report.
+    <Fact>
+    Public Sub CalcoloOrarioDiDueLocali()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim mi As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = "Milano", .Nazione = "Italia", .Provincia = "MI", .ZonaClimatica_INDICE = 5, .GradiGiorno = 2404, .Altezza = 122,
+            .LatitudineG = 45, .LatitudineM = 28, .LongitudineG = 9, .LongitudineM = 11, .DataInizio = New Date(2010, 10, 15), .DataFine = New Date(2010, 4, 15), .N_GG_Riscaldamento = 183}
+        For m = 0 To 11
+            mi.Temperatura_MediaMensile_2013(m) = {1.7, 4.2, 9.2, 14, 17.9, 22.5, 25.1, 24.1, 20.4, 14, 7.9, 3.1}(m)
+            mi.Irradiazione_Diretta_H_2013(m) = {2, 4, 7, 10, 13, 15, 16, 13, 9, 5, 2, 2}(m)
+            mi.Irradiazione_Diffusa_H_2013(m) = {2, 3, 5, 7, 8, 9, 8, 7, 5, 4, 2, 2}(m)
+            mi.Pe_2013(m) = 800 + 50 * m
+            mi.DeltaTheta_2013(m) = 8
+        Next
+        Assert.True(mi.WriteOnDBSqlCE(db))
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "pdc_" & Guid.NewGuid().ToString("N"))).FullName
+        TERMOLOG.Archivi.ClGlobal.folderTemp = cartella
+        Dim rel = IO.Path.Combine(cartella, "relazione.rel")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), rel, True)
+        ' the project's structures in its report database: a window (1.2 x 1.0 m, Uw 2) and a precalculated wall (U 0.8)
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & rel)
+            cn.Open()
+            Using c = cn.CreateCommand()
+                c.CommandText = "INSERT INTO Finestre (DescrizioneS,TTot,Uw,ag1,af1,kg1,kf1,lg1,kl1,Larghezza1,Altezza1,Sopraluce_1,sottoluce_1,Tipo_1,OggettoIntervento,TrasmTau,g,boolNessunaSchermaturaMobile,Preferita,DoveDisperdo) VALUES ('Finestra',2,2,1,0.2,1.8,2.5,4,0.06,120,100,0,0,0,0,0,0.6,1,0,'Esterno')"
+                c.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim parete As New TERMOLOG.Archivi.Elementi.Precalcolata With {.Nome = "Muratura", .Tipo = TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PARETE, .U = 0.8, .Capacita = 150, .DisperdeVerso = "Esterno"}
+        parete.writeOnDB(rel)
+        TERMOLOG.Archivi.ClGlobal.prog = New TERMOLOG.Archivi.clProgetto
+        Dim p As New clPDC With {.Comune = "Milano"}
+        For Each nome In {"Soggiorno", "Camera"}
+            Dim l As New ProgettoPDC.clLocale With {.nome = nome, .S = 20, .V = 54}
+            p.locali.Add(l)
+            p.dispersioni.Add(New clDispersione With {.locale = nome, .tipo = "Parete", .precalcolata = True, .iddb = parete.Id, .sup = 15, .detrai = 1.2, .orienta = "S", .beta = 90, .verso = "Esterno", .U = 0.8})
+            p.dispersioni.Add(New clDispersione With {.locale = nome, .tipo = "Finestra", .iddb = 1, .sup = 1.2, .orienta = "S", .beta = 90, .verso = "Esterno", .U = 2})
+        Next
+        frmMAIN.ilProgetto = p
+        frmMAIN.PreparaVariabiliGlobali()
+        ' the municipality's hourly climate, as the climate import saves it: 31 January and two February days at 0 °C
+        Dim clima As New EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016(True)
+        clima.climate = Enumerable.Range(0, 72).Select(Function(i) New EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Climate With {
+            .year = 2010, .month = If(i < 24, 1, 2), .monthday = If(i < 24, 31, i \ 24), .day = If(i < 24, 31, 31 + i \ 24), .hour = 1 + i Mod 24, .week = 5, .tetae_air = 0, .H = 3, .vw = 2}).ToArray()
+        clima.SalvaClima(EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016.GetXML_DatiClimatici(TERMOLOG.Archivi.ClGlobal.prog.istanzaComune.GUID), True, False)
+        Using f As New Form With {.Width = 900, .Height = 700}
+            Dim pannello As New ctrCalcolo With {.Dock = DockStyle.Fill, .folderTemp = cartella}
+            f.Controls.Add(pannello)
+            f.Show()
+            Application.DoEvents()
+            pannello.Calcolo(True)
+        End Using
+        For i = 0 To 1
+            Dim locale = p.locali(i)
+            Assert.Equal(72, locale.fihnd.Length)
+            Assert.True(locale.fihnd.Skip(24).All(Function(w) w > 0), locale.nome)
+            Assert.True(locale.maxh > 0)
+            Assert.True(IO.File.Exists(IO.Path.Combine(cartella, "grafico-" & i & ".png")))
+        Next
+    End Sub
 End Class

@@ -26,7 +26,7 @@ Partial Public Class clEN_ISO_DIS_52016
 
     Private Property numConteggiTempoDiCalcolo As Single
 
-    Public Property Sonde As Dictionary(Of Integer, clEN_ISO_DIS_52016_Probes)
+    Public Property Sonde As New Dictionary(Of Integer, clEN_ISO_DIS_52016_Probes)
 
 
     Public Property SoleSemplice As Boolean
