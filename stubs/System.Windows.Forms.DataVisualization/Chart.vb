@@ -295,19 +295,21 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Sub DrawAxisGridAndLabels(g As Graphics, axis As Axis, plot As RectangleF, horizontal As Boolean)
+            ' Lines and labels are counted, at most 200 of each: an infinite or huge scale draws none or fewer.
+            Dim range = axis.ScaleMax - axis.ScaleMin
+            If Double.IsNaN(range) OrElse Double.IsInfinity(range) OrElse range <= 0 Then Return
             Dim stp = AxisStep(axis)
-            Dim n = (axis.ScaleMax - axis.ScaleMin) / stp
-            If n > 200 Then stp = (axis.ScaleMax - axis.ScaleMin) / 200
+            If Not (range / stp <= 200) Then stp = range / 200
             Dim gridStep = If(Double.IsNaN(axis.MajorGrid.Interval) OrElse axis.MajorGrid.Interval <= 0, stp, axis.MajorGrid.Interval)
+            If Not (range / gridStep <= 200) Then gridStep = range / 200
             Using gp = MakePen(axis.MajorGrid.LineColor, axis.MajorGrid.LineWidth, axis.MajorGrid.LineDashStyle), br As New SolidBrush(Color.Black)
-                Dim v = axis.ScaleMin
-                While v <= axis.ScaleMax + gridStep * 0.001 AndAlso axis.MajorGrid.Enabled
+                For k = 0 To If(axis.MajorGrid.Enabled, CInt(Math.Floor(range / gridStep + 0.001)), -1)
+                    Dim v = axis.ScaleMin + k * gridStep
                     Dim px = CSng(If(axis.IsLogarithmic, axis.PixelFrom + (v - axis.ScaleMin) / (axis.ScaleMax - axis.ScaleMin) * (axis.PixelTo - axis.PixelFrom), axis.ValueToPixelPosition(v)))
                     If horizontal Then g.DrawLine(gp, px, plot.Top, px, plot.Bottom) Else g.DrawLine(gp, plot.Left, px, plot.Right, px)
-                    v += gridStep
-                End While
-                v = axis.ScaleMin
-                While v <= axis.ScaleMax + stp * 0.001 AndAlso axis.LabelStyle.Enabled
+                Next
+                For k = 0 To If(axis.LabelStyle.Enabled, CInt(Math.Floor(range / stp + 0.001)), -1)
+                    Dim v = axis.ScaleMin + k * stp
                     Dim px = CSng(axis.PixelFrom + (v - axis.ScaleMin) / (axis.ScaleMax - axis.ScaleMin) * (axis.PixelTo - axis.PixelFrom))
                     Dim text = FormatValue(axis, v)
                     Dim sz = g.MeasureString(text, axis.LabelStyle.Font)
@@ -316,8 +318,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Else
                         g.DrawString(text, axis.LabelStyle.Font, br, plot.Left - sz.Width - 3, px - sz.Height / 2)
                     End If
-                    v += stp
-                End While
+                Next
             End Using
         End Sub
 
