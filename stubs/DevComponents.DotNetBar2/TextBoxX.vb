@@ -34,6 +34,16 @@ Namespace DevComponents.DotNetBar.Controls
             Return New InputButtonSettings(Me, b)
         End Function
 
+        ' The watermark: drawn greyed over the empty box while it has no focus.
+        Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+            MyBase.WndProc(m)
+            If m.Msg = &HF AndAlso WatermarkEnabled AndAlso WatermarkText <> "" AndAlso Text = "" AndAlso Not Focused Then
+                Using g As System.Drawing.Graphics = CreateGraphics()
+                    System.Windows.Forms.TextRenderer.DrawText(g, WatermarkText, If(WatermarkFont, Font), ClientRectangle, System.Drawing.SystemColors.GrayText, System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.Left)
+                End Using
+            End If
+        End Sub
+
         ' named by part 028 (solar)
         Public Property WatermarkImageAlignment As System.Drawing.ContentAlignment
     End Class
