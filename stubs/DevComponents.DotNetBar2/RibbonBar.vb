@@ -23,6 +23,14 @@ Namespace DevComponents.DotNetBar
             AddHandler Items.Changed, Sub() ShowItems()
         End Sub
 
+        ' A button's caption: its item's text; an item shown by its icon alone (the icons are blank placeholders here) by its
+        ' tooltip, else by its name without the lower-case prefix (cmdRegistra: Registra).
+        Private Shared Function Caption(item As BaseItem) As String
+            If Not String.IsNullOrEmpty(item.Text) OrElse TypeOf item IsNot ButtonItem Then Return item.Text
+            If Not String.IsNullOrEmpty(item.Tooltip) Then Return item.Tooltip
+            Return System.Text.RegularExpressions.Regex.Replace(If(item.Name, ""), "^[a-z]+(?=[A-Z])", "")
+        End Function
+
         ' Builds one control per item: a button for a ButtonItem, a label for a LabelItem, the hosted control of a ControlContainerItem.
         Private Sub ShowItems()
             Controls.Clear()
@@ -48,7 +56,7 @@ Namespace DevComponents.DotNetBar
                 Dim bi As ButtonItem = DirectCast(item, ButtonItem)
                 Dim img As System.Drawing.Image = bi.Image
                 If img Is Nothing AndAlso Images IsNot Nothing AndAlso bi.ImageIndex >= 0 AndAlso bi.ImageIndex < Images.Images.Count Then img = Images.Images(bi.ImageIndex)
-                Dim b As New System.Windows.Forms.Button With {.Text = item.Text, .Tag = item, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
+                Dim b As New System.Windows.Forms.Button With {.Text = Caption(item), .Tag = item, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
                 AddHandler b.Click, Sub() item.RaiseClick()
                 c = b
             Else
