@@ -497,8 +497,8 @@ CREATE TABLE [Caldaie] (
 );
 INSERT INTO [Caldaie] ([tipo],[marca],[modello],[descrizione],[utilizzo],[Fluido],[sistemagenerazione],[100Pu1],[PnTarga],[preferito],[protetto],[Visibile],[GUID]) VALUES (1,'Generica','Caldaia a condensazione 24 kW','Caldaia murale a condensazione',2,1,0,24,24,0,1,1,'0f6c2b8e-7a4d-4c1e-9b7a-5d2e8c9f1a02');
 -- The municipalities' archive (Regione, Provincia, Comune): the tables and columns the code reads and writes
--- (DAComune, with DataAccess's default columns), without rows; the panels that fill province and postcode lists from
--- them open on an empty list.
+-- (DAComune, with DataAccess's default columns); Regione and Provincia with their rows below, Comune without rows
+-- (the municipality editors enter them).
 CREATE TABLE [Regione] (
   [IDRegione] INTEGER PRIMARY KEY AUTOINCREMENT,
   [Regione] nvarchar(100),
@@ -508,8 +508,144 @@ CREATE TABLE [Provincia] (
   [IDProvincia] INTEGER PRIMARY KEY AUTOINCREMENT,
   [Provincia] nvarchar(100),
   [Sigla] nvarchar(4),
-  [IDRegione] int
+  [IDRegione] int,
+  [IDComuneRiferimento] int
 );
+-- Italy's regions (IDRegione as Comune.E_ID_REGIONE numbers them, Codice the ISTAT code; region 0, "-", first in
+-- the editors' list, is a municipality abroad's) and its 110 provinces (IDProvincia in alphabetical order; 111, sigla
+-- "-" in region 0, is the province of a municipality abroad, as the municipality editors and the EPW import write it)
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (0,'-','');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (1,'Piemonte','01');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (2,'Valle d`Aosta','02');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (3,'Liguria','07');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (4,'Lombardia','03');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (5,'Trentino - Alto Adige','04');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (6,'Veneto','05');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (7,'Friuli-Venezia Giulia','06');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (8,'Emilia-Romagna','08');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (9,'Toscana','09');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (10,'Umbria','10');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (11,'Marche','11');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (12,'Lazio','12');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (13,'Abruzzo','13');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (14,'Molise','14');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (15,'Campania','15');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (16,'Puglia','16');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (17,'Basilicata','17');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (18,'Calabria','18');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (19,'Sicilia','19');
+INSERT INTO [Regione] ([IDRegione],[Regione],[Codice]) VALUES (20,'Sardegna','20');
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (1,'Agrigento','AG',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (2,'Alessandria','AL',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (3,'Ancona','AN',11);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (4,'Aosta','AO',2);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (5,'Arezzo','AR',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (6,'Ascoli Piceno','AP',11);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (7,'Asti','AT',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (8,'Avellino','AV',15);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (9,'Bari','BA',16);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (10,'Barletta-Andria-Trani','BT',16);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (11,'Belluno','BL',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (12,'Benevento','BN',15);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (13,'Bergamo','BG',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (14,'Biella','BI',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (15,'Bologna','BO',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (16,'Bolzano','BZ',5);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (17,'Brescia','BS',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (18,'Brindisi','BR',16);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (19,'Cagliari','CA',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (20,'Caltanissetta','CL',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (21,'Campobasso','CB',14);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (22,'Carbonia-Iglesias','CI',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (23,'Caserta','CE',15);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (24,'Catania','CT',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (25,'Catanzaro','CZ',18);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (26,'Chieti','CH',13);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (27,'Como','CO',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (28,'Cosenza','CS',18);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (29,'Cremona','CR',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (30,'Crotone','KR',18);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (31,'Cuneo','CN',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (32,'Enna','EN',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (33,'Fermo','FM',11);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (34,'Ferrara','FE',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (35,'Firenze','FI',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (36,'Foggia','FG',16);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (37,'Forlì-Cesena','FC',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (38,'Frosinone','FR',12);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (39,'Genova','GE',3);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (40,'Gorizia','GO',7);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (41,'Grosseto','GR',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (42,'Imperia','IM',3);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (43,'Isernia','IS',14);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (44,'L`Aquila','AQ',13);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (45,'La Spezia','SP',3);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (46,'Latina','LT',12);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (47,'Lecce','LE',16);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (48,'Lecco','LC',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (49,'Livorno','LI',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (50,'Lodi','LO',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (51,'Lucca','LU',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (52,'Macerata','MC',11);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (53,'Mantova','MN',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (54,'Massa-Carrara','MS',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (55,'Matera','MT',17);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (56,'Medio Campidano','VS',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (57,'Messina','ME',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (58,'Milano','MI',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (59,'Modena','MO',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (60,'Monza e Brianza','MB',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (61,'Napoli','NA',15);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (62,'Novara','NO',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (63,'Nuoro','NU',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (64,'Ogliastra','OG',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (65,'Olbia-Tempio','OT',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (66,'Oristano','OR',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (67,'Padova','PD',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (68,'Palermo','PA',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (69,'Parma','PR',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (70,'Pavia','PV',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (71,'Perugia','PG',10);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (72,'Pesaro e Urbino','PU',11);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (73,'Pescara','PE',13);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (74,'Piacenza','PC',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (75,'Pisa','PI',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (76,'Pistoia','PT',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (77,'Pordenone','PN',7);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (78,'Potenza','PZ',17);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (79,'Prato','PO',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (80,'Ragusa','RG',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (81,'Ravenna','RA',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (82,'Reggio Calabria','RC',18);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (83,'Reggio Emilia','RE',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (84,'Rieti','RI',12);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (85,'Rimini','RN',8);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (86,'Roma','RM',12);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (87,'Rovigo','RO',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (88,'Salerno','SA',15);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (89,'Sassari','SS',20);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (90,'Savona','SV',3);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (91,'Siena','SI',9);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (92,'Siracusa','SR',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (93,'Sondrio','SO',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (94,'Taranto','TA',16);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (95,'Teramo','TE',13);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (96,'Terni','TR',10);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (97,'Torino','TO',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (98,'Trapani','TP',19);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (99,'Trento','TN',5);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (100,'Treviso','TV',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (101,'Trieste','TS',7);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (102,'Udine','UD',7);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (103,'Varese','VA',4);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (104,'Venezia','VE',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (105,'Verbano-Cusio-Ossola','VB',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (106,'Vercelli','VC',1);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (107,'Verona','VR',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (108,'Vibo Valentia','VV',18);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (109,'Vicenza','VI',6);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (110,'Viterbo','VT',12);
+INSERT INTO [Provincia] ([IDProvincia],[Provincia],[Sigla],[IDRegione]) VALUES (111,'Estero','-',0);
 CREATE TABLE [Comune] (
   [IDComune] INTEGER PRIMARY KEY AUTOINCREMENT,
   [Comune] nvarchar(100),

@@ -485,6 +485,16 @@ Partial Public Class frm_Comune
 
       comune.WriteOnDB(nomeDB, Nothing, False)
 
+      ' The general data choose the municipality from the program's archive (and copy it into the report from there):
+      ' one the archive lacks is written there too, as a new record.
+      Dim inArchivio As New Archivi.Elementi.Comune
+      If Not inArchivio.RetrieveFromDb(comune.Nome, nomeDB_Archivio, Nothing) Then
+        Dim idRelazione As Integer = comune.ID
+        comune.ID = 0
+        comune.WriteOnDB(nomeDB_Archivio, Nothing, False)
+        comune.ID = idRelazione
+      End If
+
       ' The listener is reset only after WriteOnDB returns, so if the write fails the form still
       ' shows its edits as unsaved.
       dataListener.ResetListener()

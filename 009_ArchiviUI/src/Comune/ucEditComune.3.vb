@@ -539,7 +539,8 @@ Namespace Comune
                     Return False
                 End If
 
-                If cmbProvincia.SelectedIndex <= 0 Then
+                ' a region's list holds its provinces only: its first one is a choice as the others
+                If cmbProvincia.SelectedIndex < 0 Then
                     MsgBox(My.Resources.E_necessario_inserire_la_provi0, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                     TabControlMAIN.SelectedTab = TabPageAnagrafica
                     cmbProvincia.Focus()

@@ -1,0 +1,122 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Strumenti
+Imports Xunit
+
+' The project's data as a user enters them in the main window: the municipality with its climate data, a wall made of
+' the archive's materials, the project saved. Each begins behind the demo check, as FinestraTests does.
+Public Class FinestraDatiProgettoTests
+
+    Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Esegui(o As Object, nome As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(nome, Tutti).Invoke(o, args)
+    End Function
+
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Dim p = o.GetType().GetProperty(nome, Tutti)
+        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nome, Tutti).GetValue(o))
+    End Function
+
+    ' The main window as the program starts it, on a new project ("Termolog.exe *.relx"), with the shipped archive as
+    ' the user's archive and the shipped empty report.
+    Private Shared Function NuovoProgetto() As Termolog.frmTermolog
+        Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim vuota = Programma.Nome_dbRelazioneVuota
+        Directory.CreateDirectory(Path.GetDirectoryName(vuota))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
+        AggiornaDB.AggiornaRelazioneSDF(vuota)
+        Dim forms = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim f = CType(Campo(forms, "frmTermolog"), Termolog.frmTermolog)
+        Dim t = Programma.GetTempFolder
+        GetType(Termolog.frmTermolog).GetField("FolderTemp", Tutti).SetValue(f, t)
+        Campo(Campo(f, "CtrDispersioni1"), "Ig1").pFolderTemp = t
+        Assert.True(CBool(Esegui(f, "IO_Nuova_Relazione", True, True)))
+        Return f
+    End Function
+
+    Private Shared Sub InItaliano(azione As Action)
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            azione()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    ' The relation ribbon's "Comune" (MostraComuneRelazione): the municipality editor on the project's municipality,
+    ' filled as a user fills it (Italian: region, then one of its provinces; foreign: the country) with its monthly
+    ' climate data, and saved with its OK.
+    Private Shared Sub ComuneDallaFinestra(nome As String, regione As Integer, sigla As String)
+        Using c As New ArchiviUI.Comune.frm_Comune(nome)
+            Esegui(c, "frm_Comune_Load", Nothing, EventArgs.Empty)
+            Campo(c, "txtComune").Text = nome
+            If regione > 0 Then
+                Campo(c, "chkItalia").Checked = True
+                Campo(c, "cmbRegione").SelectedValue = regione
+                Dim province = CType(Campo(c, "cmbProvincia"), ComboBox)
+                province.SelectedIndex = province.FindStringExact(sigla)
+                Campo(c, "cmbZonaGeo").SelectedIndex = 0
+                Campo(c, "cmbZonaClimatica").SelectedIndex = 3
+            Else
+                Campo(c, "chkItalia").Checked = False
+                Campo(c, "txtNazione").Text = "Francia"
+            End If
+            Campo(c, "cmbZonaVento").SelectedIndex = 1
+            Campo(c, "cmbDirezioneVento").SelectedIndex = 0
+            Esegui(c, "DatiClimatici_CreaControlli", False, False)
+            Dim mensili = Campo(Campo(c, "CtrComune_DatiClimatici1"), "Tabella2013")
+            For m = 1 To 12
+                mensili(1, m).CellValue = Te(m - 1).ToString()
+            Next
+            Esegui(c, "cmdRegistra_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(DialogResult.OK, c.DialogResult)
+        End Using
+    End Sub
+
+    Private Shared ReadOnly Te As Double() = {1.5, 3.2, 7.1, 10.9, 15.4, 19.6, 22.3, 22.0, 18.2, 13.5, 8.1, 3.4}
+
+    ' An Italian municipality entered with its monthly climate data (Pescara: Abruzzo lists its four provinces) is
+    ' chosen in the general data: its province comes from the archive, and the general data's save takes it with its
+    ' climate into the project.
+    <Fact> Sub Comune_italiano_inserito_e_scelto_nei_dati_generali()
+        InItaliano(
+            Sub()
+                Dim f = NuovoProgetto()
+                Assert.Equal({"AQ", "CH", "PE", "TE"}, CType(TERMOLOG.Archivi.Elementi.Comune.GetTabellaProvince(TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Abruzzo), DataTable).Rows.Cast(Of DataRow).Select(Function(r) r("Sigla").ToString))
+                ComuneDallaFinestra("Pescara", TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Abruzzo, "PE")
+
+                Dim dg = Campo(f, "ctrHOME_datiGenerali1")
+                Campo(dg, "txtComune").Text = "Pescara"
+                Esegui(dg, "Mostra_Comune")
+                Assert.Equal("PE", CStr(Campo(dg, "txtProvincia").Text))
+                Campo(dg, "cmbIntervento").ComboBox.SelectedIndex = 0
+                Assert.True(CBool(dg.Registra(False)))
+                Assert.Equal("Pescara", ClGlobal.prog.Comune)
+                Assert.Equal("PE", ClGlobal.prog.istanzaComune.Provincia)
+                Assert.Equal(Te, ClGlobal.prog.istanzaComune.Temperatura_MediaMensile_2013)
+            End Sub)
+    End Sub
+
+    ' A municipality abroad (no region, the province abroad) written by the editor is read back as the window reads
+    ' the project's municipality after it (MostraComuneRelazione's AggiornaDati_Comune_Zone_Strutture).
+    <Fact> Sub Comune_estero_riletto_dopo_il_salvataggio()
+        InItaliano(
+            Sub()
+                NuovoProgetto()
+                ClGlobal.prog.Comune = "Parigi"
+                ComuneDallaFinestra("Parigi", 0, "")
+                clDati.AggiornaDati_Comune_Zone_Strutture(ClGlobal.folderTemp, ClGlobal.prog, True)
+                Dim c = ClGlobal.prog.istanzaComune
+                Assert.Equal({"Parigi", "Francia", "-"}, {c.Nome, c.Nazione, c.Provincia})
+                Assert.Equal(111, c.IDProvincia)
+                Assert.Equal(Te, c.Temperatura_MediaMensile_2013)
+            End Sub)
+    End Sub
+
+End Class
