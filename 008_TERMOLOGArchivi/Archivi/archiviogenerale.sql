@@ -62,7 +62,7 @@ CREATE TABLE [Materiali] (
   [Rigidita] float,
   [NomeAlt] nvarchar(255),
   [Sync] bit,
-  [IDCasaClima] int
+  [IDCasaClima] int NOT NULL DEFAULT 0
 );
 
 CREATE TABLE [Struttura] (

@@ -59,6 +59,9 @@ Partial Public Class frmTermolog
         ClGlobal.prog = progettoCorrente
         ClGlobal.folderTemp = FolderTemp
         progettoCorrente.Salva(True)
+        ' the report's structures are made of the report's own materials (its editors list them, the surface resistances
+        ' are looked up there by name): the new report (its database made anew by the project) takes the archive's
+        Archivi.Elementi.clCollezioneMateriali.AggiornaRelazioneConMateriali(True, FolderTemp, False, 0)
 
         Generale_AggiornaCaptionMDI_ConRelazione()
 

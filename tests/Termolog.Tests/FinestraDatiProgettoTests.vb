@@ -119,4 +119,48 @@ Public Class FinestraDatiProgettoTests
             End Sub)
     End Sub
 
+    ' The Structures tab's new wall (STRUTTURA_Esistente_Mostra's editor on the project's database) of a new project:
+    ' the materials panel lists the archive's materials, the wall begins between the inside and outside surface
+    ' resistances, and four layers dropped from the panel with their thicknesses give U = 1/(Rsi + Rse + sum d/lambda).
+    ' Saved, the wall reads back with its six layers.
+    <Fact> Sub Parete_di_materiali_dell_archivio_con_le_resistenze_superficiali()
+        InItaliano(
+            Sub()
+                Dim f = NuovoProgetto()
+                Dim t = ClGlobal.folderTemp
+                Dim id As Integer, r As Double
+                Using p As New Termolog.frm_Progetta(t, 0, "Parete", Programma.Nome_dbRelazioneCorrente(t), ClGlobal.prog, f, False, CType(Campo(f, "CtrDispersioni1"), Termolog.ctrDispersioni), False, Nothing, "", "")
+                    p.Show()
+                    Campo(p, "TabControlAdvMain").SelectedIndex = 1
+                    Dim albero = CType(Campo(p, "TWElencoMateriali"), DevComponents.AdvTree.AdvTree)
+                    If albero.Nodes.Count = 0 Then Esegui(p, "Materiali_Carica")
+                    Dim materiali = albero.Nodes.Cast(Of DevComponents.AdvTree.Node).SelectMany(Function(n) n.Nodes.Cast(Of DevComponents.AdvTree.Node)).ToDictionary(Function(n) n.Text, Function(n) CInt(n.Tag))
+                    Dim foglio = Campo(p, "foglio")
+                    Assert.Equal({"Adduttanza interna (flusso orizzontale)", "", "Adduttanza esterna (flusso orizzontale)"}, {CStr(foglio(1, 1).Text), CStr(foglio(2, 1).Text), CStr(foglio(3, 1).Text)})
+
+                    Dim aggiungi = p.GetType().GetMethod("Materiale_Aggiungi", Tutti, Nothing, {GetType(Integer), GetType(Integer), GetType(Boolean)}, Nothing)
+                    Dim strati = {("Intonaco interno", 15.0, 0.7), ("Blocchi in laterizio (30 cm)", 300.0, 0.24), ("Polistirene espanso (EPS)", 100.0, 0.035), ("Intonaco esterno", 20.0, 0.9)}
+                    r = 1 / 7.69 + 1 / 25.0
+                    For i = 0 To strati.Length - 1
+                        aggiungi.Invoke(p, New Object() {2 + i, materiali(strati(i).Item1), False})
+                        Esegui(p, "Struttura_AggiornaRiga", 2 + i, CSng(strati(i).Item2), False)
+                        r += strati(i).Item2 / 1000 / strati(i).Item3
+                    Next
+                    Assert.Equal(1 / r, CDbl(Campo(p, "lblU").Text), 3)
+                    Campo(p, "txtNome").Text = "Parete in laterizio isolata"
+                    Assert.True(CBool(Esegui(p, "Struttura_Registra")))
+                    id = CInt(Campo(p, "IDStruttura"))
+                End Using
+                Dim letta As New TERMOLOG.Archivi.Elementi.Opaca
+                letta.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(t), id, False, Nothing)
+                Assert.Equal(6, letta.Materiali.Count)
+                Assert.True(letta.Materiali.All(Function(m) m.Id > 0))
+                ' The 11300 calculation's periodic transmittance of the wall (its layers' heat capacities): a number.
+                Dim sf As New TERMOLOG.Archivi.Sfasamento.Sfasamento_Calcolo(letta, 0, Programma.Nome_dbRelazioneCorrente(t), letta.Esposizione_Stringa, True)
+                sf.Calcola(24)
+                Dim y12 = sf.Risultati.Y12.Modulo()
+                Assert.True(y12 > 0 AndAlso y12 < 1 / r, y12.ToString)
+            End Sub)
+    End Sub
+
 End Class
