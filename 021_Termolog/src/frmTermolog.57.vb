@@ -704,13 +704,19 @@ Partial Public Class frmTermolog
 
 #Region "IO (salva)"
 
-    ''' <summary>The application menu's save: the project saved and packed by the user (named first when it has no name yet).</summary>
+    ''' <summary>
+    ''' The application menu's save: the project saved and packed by the user (named first when it has no name yet).
+    ''' The demo version saves nothing: past IO_PuòSalvare the save would pack the report without its building
+    ''' (ignew.xml), and the file opened again would lose its zones.
+    ''' </summary>
     Public Function IO_Salva() As Boolean
+        If Not IO_PuòSalvare(True) Then Return False
         Return IO_SalvaEComprimi_Relazione(True)
     End Function
 
-    ''' <summary>The application menu's save as: the project saved and packed under a name the user chooses.</summary>
+    ''' <summary>The application menu's save as: the project saved and packed under a name the user chooses (not in the demo version).</summary>
     Public Function IO_SalvaConNome() As Boolean
+        If Not IO_PuòSalvare(True) Then Return False
         Return IO_SalvaEComprimi_Relazione(True, True)
     End Function
 

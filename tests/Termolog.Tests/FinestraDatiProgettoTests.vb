@@ -163,4 +163,33 @@ Public Class FinestraDatiProgettoTests
             End Sub)
     End Sub
 
+    ' The program as the README starts it runs in demo mode (the licence check's outcome, pVersioneDEMO): the
+    ' application menu's save says so and writes no file. Before, it packed the report without its building
+    ' (ignew.xml) and the file, opened again, lost its zones (ArmonizzaInvolucro drops zones whose unit the building
+    ' lacks). Behind the check FinestraTests saves the project and opens it again.
+    <Fact> Sub Salva_in_versione_dimostrativa_non_scrive_il_file()
+        Dim f = NuovoProgetto()
+        Dim file = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "demo_" & Guid.NewGuid.ToString("N"))).FullName, "Casa.RelX")
+        Programma.PathRelXCorrente = file
+        Dim demo = GetType(Termolog.frmTermolog).GetField("pVersioneDEMO", Tutti)
+        Dim avvisi = 0
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   avvisi += 1
+                                   d.Close()
+                               Next
+                           End Sub
+        demo.SetValue(f, True)
+        t.Start()
+        Try
+            Assert.False(f.IO_Salva())
+        Finally
+            t.Dispose()
+            demo.SetValue(f, False)
+        End Try
+        Assert.Equal(1, avvisi)
+        Assert.False(IO.File.Exists(file))
+    End Sub
+
 End Class
