@@ -153,6 +153,16 @@ Partial Public Class frmTermolog
         SelezioneStrutture.Importa()
     End Sub
 
+    ''' <summary>The general archive's structures in the archive viewer, as the materials button opens it on the materials; the
+    ''' tab's archive tree is read again when the viewer closes.</summary>
+    Private Sub btnStrutture_Gen_Archivio_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Archivio.Click
+        On Error Resume Next
+        Using f As New frmView(Strumenti.Programma.Nome_db, pEdificio, progettoCorrente, frmView.ETIPOSTRUTTURA.OPACA_PARETE, Me, FolderTemp)
+            f.ShowDialog()
+        End Using
+        SelezioneStrutture.AggiornaArchivioGenerale()
+    End Sub
+
     ''' <summary>The button checks itself on click: checked, the general archive shows only the favourite structures.</summary>
     Private Sub btnStrutture_Gen_Preferite_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Preferite.Click
         On Error Resume Next
