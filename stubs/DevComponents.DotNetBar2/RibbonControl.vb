@@ -1,4 +1,5 @@
-' Stand-in for DevComponents.DotNetBar.RibbonControl: a strip of tabs (and other items) over the panel of the checked tab.
+' Stand-in for DevComponents.DotNetBar.RibbonControl: a strip of tabs (and other items) over the panel of the checked tab;
+' the strip wraps its items onto a second row when they do not fit the ribbon's width.
 Namespace DevComponents.DotNetBar
     Public Class RibbonControl
         Inherits System.Windows.Forms.Panel
@@ -18,7 +19,7 @@ Namespace DevComponents.DotNetBar
         Public Property Style As eDotNetBarStyle
         Public Property TabGroupHeight As Integer
 
-        Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28, .WrapContents = False}
+        Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28, .WrapContents = True, .AutoSize = True}
 
         Public Sub New()
             Dock = System.Windows.Forms.DockStyle.Top
