@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.Controls.ListViewEx: a Windows Forms ListView.
 Namespace DevComponents.DotNetBar.Controls
-    Public Class ListViewEx
+    Partial Public Class ListViewEx
         Inherits System.Windows.Forms.ListView
 
         Public Property ColumnHeaderFont As System.Drawing.Font
