@@ -20,7 +20,7 @@ Public Class FinestraPulsantiTests
 
     ' The main window as the program starts it (My.Forms' default instance), with a new report made from the shipped
     ' empty one, as the start makes it.
-    Private Shared Function FinestraConNuovoProgetto() As Termolog.frmTermolog
+    Friend Shared Function FinestraConNuovoProgetto() As Termolog.frmTermolog
         Dim vuota = Programma.Nome_dbRelazioneVuota
         Directory.CreateDirectory(Path.GetDirectoryName(vuota))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
@@ -50,6 +50,27 @@ Public Class FinestraPulsantiTests
         grafica.readFromDB(Nothing, zone.gb_Zone(3).id, False, False)
         Assert.True(grafica.boolGeometriaGrafica)
         Assert.Same(Campo(f, "newTabInvolucro"), Campo(f, "TABAttuale"))
+    End Sub
+
+    ' The structures tab's general-archive bar: "Archivio" opens the archive viewer on the general archive (closed here as
+    ' the user closes it).
+    <Fact> Sub Archivio_delle_strutture_dalla_barra_dell_archivio_generale()
+        Dim f = FinestraConNuovoProgetto()
+        Campo(f, "newTabStrutture").RaiseClick()
+        Dim aperto As Termolog.frmView = Nothing
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub(s, e)
+                               For Each v In Application.OpenForms.OfType(Of Termolog.frmView).ToList()
+                                   t.Stop()
+                                   aperto = v
+                                   v.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Campo(f, "btnStrutture_Gen_Archivio").RaiseClick()
+        t.Stop()
+        Assert.NotNull(aperto)
+        Assert.True(CBool(Campo(aperto, "LavoroSuArchivio")))
     End Sub
 
 End Class
