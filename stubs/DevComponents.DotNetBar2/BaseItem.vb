@@ -19,6 +19,17 @@ Namespace DevComponents.DotNetBar
 
         Public Event Click As EventHandler
 
+        ''' <summary>What the bars show on the item's button: its text, or, for an item shown by its image alone (the images
+        ''' are blank), its tooltip's header, else the last word of its name.</summary>
+        Friend Function Didascalia() As String
+            If Not String.IsNullOrEmpty(Text) Then Return Text
+            Dim info As SuperTooltipInfo = Nothing
+            If SuperTooltip.DiOgniElemento.TryGetValue(Me, info) AndAlso Not String.IsNullOrEmpty(info.HeaderText) Then Return info.HeaderText
+            If Not String.IsNullOrEmpty(Tooltip) Then Return Tooltip
+            If String.IsNullOrEmpty(Name) OrElse Not Name.Contains("_") Then Return ""
+            Return Name.Substring(Name.LastIndexOf("_"c) + 1)
+        End Function
+
         Public Overridable Sub RaiseClick()
             OnClick(EventArgs.Empty)
         End Sub

@@ -1,13 +1,11 @@
 ' Stand-in for DevComponents.DotNetBar.RibbonBar (part of the class used by 012 Contabilizzazione): a localizable designer
-' gives the items their texts after adding them, so the bar's buttons take their items' texts again when its window is created.
+' gives the items their texts, and the item containers their items, after adding them to the bar, so the bar shows its items
+' again when its window is created.
 Namespace DevComponents.DotNetBar
     Partial Public Class RibbonBar
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
-            For Each c As System.Windows.Forms.Control In Controls
-                Dim item = TryCast(c.Tag, BaseItem)
-                If item IsNot Nothing Then c.Text = item.Text
-            Next
+            ShowItems()
         End Sub
     End Class
 End Namespace

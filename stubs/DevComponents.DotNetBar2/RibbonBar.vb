@@ -48,8 +48,12 @@ Namespace DevComponents.DotNetBar
                 Dim bi As ButtonItem = DirectCast(item, ButtonItem)
                 Dim img As System.Drawing.Image = bi.Image
                 If img Is Nothing AndAlso Images IsNot Nothing AndAlso bi.ImageIndex >= 0 AndAlso bi.ImageIndex < Images.Images.Count Then img = Images.Images(bi.ImageIndex)
-                Dim b As New System.Windows.Forms.Button With {.Text = item.Text, .Tag = item, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
-                AddHandler b.Click, Sub() item.RaiseClick()
+                Dim b As New System.Windows.Forms.Button With {.Text = item.Didascalia(), .Tag = item, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
+                ' a button with sub-items opens them as a menu under it
+                AddHandler b.Click, Sub()
+                                        item.RaiseClick()
+                                        If bi.SubItems.Count > 0 Then bi.PopupMenu(b.PointToScreen(New System.Drawing.Point(0, b.Height)))
+                                    End Sub
                 c = b
             Else
                 c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True, .Tag = item}

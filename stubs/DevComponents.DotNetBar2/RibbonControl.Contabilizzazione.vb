@@ -6,7 +6,7 @@ Namespace DevComponents.DotNetBar
             MyBase.OnHandleCreated(e)
             For Each c As System.Windows.Forms.Control In strip.Controls
                 Dim item = TryCast(c.Tag, BaseItem)
-                If item IsNot Nothing Then c.Text = If(item.Text, item.Name)
+                If item IsNot Nothing Then c.Text = If(String.IsNullOrEmpty(item.Text), If(item.Didascalia(), item.Name), item.Text)
             Next
         End Sub
     End Class

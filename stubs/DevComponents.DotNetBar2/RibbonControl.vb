@@ -56,7 +56,7 @@ Namespace DevComponents.DotNetBar
             For Each item As BaseItem In QuickToolbarItems.Concat(Items)
                 Dim it As BaseItem = item
                 it.ContainerControl = Me
-                Dim b As New System.Windows.Forms.Button With {.Text = If(it.Text, it.Name), .AutoSize = True, .Visible = it.Visible, .Tag = it}
+                Dim b As New System.Windows.Forms.Button With {.Text = If(String.IsNullOrEmpty(it.Text), If(it.Didascalia(), it.Name), it.Text), .AutoSize = True, .Visible = it.Visible, .Tag = it}
                 AddHandler b.Click, Sub() it.RaiseClick()
                 strip.Controls.Add(b)
             Next

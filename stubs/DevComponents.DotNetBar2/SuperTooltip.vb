@@ -20,8 +20,14 @@ Namespace DevComponents.DotNetBar
         Public Property TooltipDuration As Integer
         Public Property MaximumWidth As Integer
 
+        ' Every item's tooltip, whichever component keeps it: the bars that show an item without text and with a blank image
+        ' caption it with its tooltip's header (see BaseItem.Didascalia).
+        Friend Shared ReadOnly DiOgniElemento As New System.Runtime.CompilerServices.ConditionalWeakTable(Of Object, SuperTooltipInfo)
+
         Public Sub SetSuperTooltip(owner As Object, info As SuperTooltipInfo)
             infos(owner) = info
+            DiOgniElemento.Remove(owner)
+            If info IsNot Nothing Then DiOgniElemento.Add(owner, info)
             Dim c = TryCast(owner, System.Windows.Forms.Control)
             If c IsNot Nothing Then tip.SetToolTip(c, If(info Is Nothing, Nothing, info.ToString()))
         End Sub
