@@ -18,7 +18,7 @@ Namespace DevComponents.DotNetBar
             strip.Controls.Clear()
             For Each i As BaseItem In Tabs
                 Dim item As BaseItem = i
-                Dim b As New System.Windows.Forms.Button With {.Text = i.Text, .AutoSize = True, .Visible = i.Visible}
+                Dim b As New System.Windows.Forms.Button With {.Text = i.Didascalia(), .AutoSize = True, .Visible = i.Visible, .Tag = i}
                 AddHandler b.Click, Sub()
                                         Dim t = TryCast(item, SuperTabItem)
                                         If t IsNot Nothing Then SelectedTab = t Else item.RaiseClick()
