@@ -27,6 +27,19 @@ Namespace DevComponents.DotNetBar
             Checked = valore
         End Sub
 
+        ''' <summary>A click on the box that shows the item: it checks (a radio-style item) or toggles it, as the mouse
+        ''' does, and raises Click.</summary>
+        Friend Sub CliccatoDallUtente()
+            If AutoCheck Then
+                Dim nuovo = If(CheckBoxStyle = eCheckBoxStyle.RadioButton, True, Not _checked)
+                If nuovo <> _checked Then
+                    _checked = nuovo
+                    RaiseEvent CheckedChanged(Me, New CheckBoxChangeEventArgs(Me, eEventSource.Mouse))
+                End If
+            End If
+            RaiseClick()
+        End Sub
+
         Public Property CheckBoxStyle As eCheckBoxStyle = eCheckBoxStyle.CheckBox
         Public Property CheckBoxPosition As eCheckBoxPosition = eCheckBoxPosition.Left
         Public Property TextVisible As Boolean = True

@@ -55,6 +55,13 @@ Namespace DevComponents.DotNetBar
                                         If bi.SubItems.Count > 0 Then bi.PopupMenu(b.PointToScreen(New System.Drawing.Point(0, b.Height)))
                                     End Sub
                 c = b
+            ElseIf TypeOf item Is CheckBoxItem Then
+                ' a check box that follows the item's state and changes it when clicked
+                Dim ci As CheckBoxItem = DirectCast(item, CheckBoxItem)
+                Dim cb As New System.Windows.Forms.CheckBox With {.Text = item.Text, .AutoSize = True, .Tag = item, .AutoCheck = False, .Checked = ci.Checked}
+                AddHandler cb.Click, Sub() ci.CliccatoDallUtente()
+                AddHandler ci.CheckedChanged, Sub() cb.Checked = ci.Checked
+                c = cb
             Else
                 c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True, .Tag = item}
                 If TypeOf item Is LabelItem Then AddHandler c.DoubleClick, Sub() DirectCast(item, LabelItem).RaiseDoubleClick()

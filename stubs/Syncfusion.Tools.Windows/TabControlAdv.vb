@@ -105,6 +105,16 @@ Namespace Syncfusion.Windows.Forms.Tools
             Invalidate()
         End Sub
 
+        ' What a tab shows: its page's text, or, for a page shown by its image alone (the images are blank), its super
+        ' tooltip's header.
+        Private Function Didascalia(index As Integer) As String
+            Dim c = Controls(index)
+            If Not String.IsNullOrEmpty(c.Text) Then Return c.Text
+            Dim p As TabPageAdv = TryCast(c, TabPageAdv)
+            If p IsNot Nothing AndAlso p.SuperTooltip IsNot Nothing AndAlso Not String.IsNullOrEmpty(p.SuperTooltip.Header.Text) Then Return p.SuperTooltip.Header.Text
+            Return ""
+        End Function
+
         ' The close box of a tab, or an empty rectangle when the tab shows none.
         Private Function CloseBox(index As Integer, tab As System.Drawing.Rectangle) As System.Drawing.Rectangle
             Dim p As TabPageAdv = TryCast(Controls(index), TabPageAdv)
@@ -145,7 +155,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             For i As Integer = 0 To Controls.Count - 1
                 Dim p As TabPageAdv = TryCast(Controls(i), TabPageAdv)
                 If p IsNot Nothing AndAlso Not p.TabVisible Then Continue For
-                Dim w As Integer = System.Windows.Forms.TextRenderer.MeasureText(Controls(i).Text, Font).Width + 16 + If(_showClose AndAlso p IsNot Nothing AndAlso p.ShowCloseButton, 18, 0)
+                Dim w As Integer = System.Windows.Forms.TextRenderer.MeasureText(Didascalia(i), Font).Width + 16 + If(_showClose AndAlso p IsNot Nothing AndAlso p.ShowCloseButton, 18, 0)
                 Yield New KeyValuePair(Of Integer, System.Drawing.Rectangle)(i, New System.Drawing.Rectangle(x, 0, w, TabHeight))
                 x += w
             Next
@@ -161,7 +171,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                 If t.Key = _selectedIndex Then e.Graphics.FillRectangle(System.Drawing.SystemBrushes.ControlLight, t.Value)
                 e.Graphics.DrawRectangle(System.Drawing.SystemPens.ControlDark, t.Value)
                 Dim box = CloseBox(t.Key, t.Value)
-                System.Windows.Forms.TextRenderer.DrawText(e.Graphics, Controls(t.Key).Text, Font, New System.Drawing.Rectangle(t.Value.X, t.Value.Y, If(box.IsEmpty, t.Value.Width, box.X - t.Value.X), t.Value.Height), ForeColor)
+                System.Windows.Forms.TextRenderer.DrawText(e.Graphics, Didascalia(t.Key), Font, New System.Drawing.Rectangle(t.Value.X, t.Value.Y, If(box.IsEmpty, t.Value.Width, box.X - t.Value.X), t.Value.Height), ForeColor)
                 If Not box.IsEmpty Then System.Windows.Forms.TextRenderer.DrawText(e.Graphics, "x", Font, box, If(t.Key = _selectedIndex, CloseButtonForeColor, InactiveCloseButtonForeColor))
             Next
         End Sub
