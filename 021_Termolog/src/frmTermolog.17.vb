@@ -269,6 +269,7 @@ Partial Public Class frmTermolog
             RibbonBarStampa_Strumenti.RecalcLayout()
         End If
 
+        Controlli_Istanzia_STAMPA()
         ctrHOME_Stampa1.New_Load(FolderTemp, False, progettoCorrente.isDinamico)
         ctrHOME_Stampa1.Dock = DockStyle.Fill
         System.Windows.Forms.Application.DoEvents()

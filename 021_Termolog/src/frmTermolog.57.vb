@@ -611,6 +611,22 @@ Partial Public Class frmTermolog
 
 #End Region
 
+#Region "STAMPA (pagina)"
+
+    ''' <summary>
+    ''' The print tab's page, made once as the diagnosis window makes its own (frmDiagnosi's interfaccia_CreaStampa) and added
+    ''' to the window's body, hidden until the tab shows it; the tab reads it as ctrHOME_Stampa1, its buttons and events as
+    ''' ctrHOME_Stampa2.
+    ''' </summary>
+    Private Sub Controlli_Istanzia_STAMPA()
+        If ctrHOME_Stampa1 IsNot Nothing Then Exit Sub
+        ctrHOME_Stampa1 = New ctrHOME_Stampa With {.Visible = False, .Dock = DockStyle.Fill}
+        ctrHOME_Stampa2 = ctrHOME_Stampa1
+        Controls.Add(ctrHOME_Stampa1)
+    End Sub
+
+#End Region
+
 #Region "STAMPA (documento)"
     ' The print tab's buttons act on the document shown in its viewer (ctrHOME_Stampa2, the one the edit toggle
     ' btnStampa_Modifica switches), through the viewer's own commands.

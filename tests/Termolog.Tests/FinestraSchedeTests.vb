@@ -21,6 +21,17 @@ Public Class FinestraSchedeTests
         Assert.Equal(2, CType(Campo(confronto, "ListViewErrori"), ListView).Groups.Count)
     End Sub
 
+    ' The print tab, clicked: its page is made and shown, and the tab's buttons (which read it under its other name) act
+    ' on the same page.
+    <Fact> Sub La_scheda_stampa_mostra_la_sua_pagina()
+        Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
+        Campo(f, "NewTABStampa").RaiseClick()
+        Dim pagina = CType(Campo(f, "ctrHOME_Stampa1"), Termolog.ctrHOME_Stampa)
+        Assert.NotNull(pagina)
+        Assert.Same(pagina, Campo(f, "ctrHOME_Stampa2"))
+        Assert.Same(f, pagina.Parent)
+    End Sub
+
     ' The diagnosis window, as the calculation tab opens it on the project: it holds a compare page of its own.
     <Fact> Sub La_finestra_della_diagnosi_si_apre()
         Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
