@@ -153,6 +153,16 @@ Partial Public Class frmTermolog
         SelezioneStrutture.Importa()
     End Sub
 
+    ''' <summary>The general archive's structures in the archive viewer, as the materials button opens it on the materials; the
+    ''' tab's archive tree is read again when the viewer closes.</summary>
+    Private Sub btnStrutture_Gen_Archivio_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Archivio.Click
+        On Error Resume Next
+        Using f As New frmView(Strumenti.Programma.Nome_db, pEdificio, progettoCorrente, frmView.ETIPOSTRUTTURA.OPACA_PARETE, Me, FolderTemp)
+            f.ShowDialog()
+        End Using
+        SelezioneStrutture.AggiornaArchivioGenerale()
+    End Sub
+
     ''' <summary>The button checks itself on click: checked, the general archive shows only the favourite structures.</summary>
     Private Sub btnStrutture_Gen_Preferite_Click(sender As Object, e As EventArgs) Handles btnStrutture_Gen_Preferite.Click
         On Error Resume Next
@@ -597,6 +607,22 @@ Partial Public Class frmTermolog
     ''' <summary>Restores the current project's database (frmTermolog.45's RipristinaRelazione, which nothing else calls).</summary>
     Private Sub btnSuperTAB_RipristinaFile_File_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_RipristinaFile_File.Click
         RipristinaRelazione()
+    End Sub
+
+#End Region
+
+#Region "STAMPA (pagina)"
+
+    ''' <summary>
+    ''' The print tab's page, made once as the diagnosis window makes its own (frmDiagnosi's interfaccia_CreaStampa) and added
+    ''' to the window's body, hidden until the tab shows it; the tab reads it as ctrHOME_Stampa1, its buttons and events as
+    ''' ctrHOME_Stampa2.
+    ''' </summary>
+    Private Sub Controlli_Istanzia_STAMPA()
+        If ctrHOME_Stampa1 IsNot Nothing Then Exit Sub
+        ctrHOME_Stampa1 = New ctrHOME_Stampa With {.Visible = False, .Dock = DockStyle.Fill}
+        ctrHOME_Stampa2 = ctrHOME_Stampa1
+        Controls.Add(ctrHOME_Stampa1)
     End Sub
 
 #End Region
