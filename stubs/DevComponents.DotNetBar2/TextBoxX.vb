@@ -1,10 +1,39 @@
-' Stand-in for DevComponents.DotNetBar.Controls.TextBoxX: a Windows Forms TextBox.
+' Stand-in for DevComponents.DotNetBar.Controls.TextBoxX: a Windows Forms TextBox; an empty box shows its watermark text
+' (grey, inside the box) until it gets the focus.
 Namespace DevComponents.DotNetBar.Controls
     Public Class TextBoxX
         Inherits System.Windows.Forms.TextBox
 
         Public Property WatermarkBehavior As eWatermarkBehavior
-        Public Property WatermarkText As String = ""
+        Public Property WatermarkText As String
+            Get
+                Return _watermark.Text
+            End Get
+            Set(value As String)
+                _watermark.Text = If(value, "")
+                ShowWatermark()
+            End Set
+        End Property
+        Private ReadOnly _watermark As New System.Windows.Forms.Label With {.AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill, .ForeColor = System.Drawing.Color.Gray, .Visible = False}
+
+        Public Sub New()
+            Controls.Add(_watermark)
+            AddHandler _watermark.Click, Sub() Focus()
+        End Sub
+
+        Private Sub ShowWatermark()
+            _watermark.Visible = WatermarkEnabled AndAlso _watermark.Text <> "" AndAlso Text = "" AndAlso Not Focused
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
+            ShowWatermark()
+        End Sub
+
+        Protected Overrides Sub OnLeave(e As EventArgs)
+            MyBase.OnLeave(e)
+            ShowWatermark()
+        End Sub
         Public Property WatermarkColor As System.Drawing.Color
 
         Public Event ButtonCustomClick As EventHandler
@@ -23,6 +52,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Protected Overrides Sub OnEnter(e As EventArgs)
             MyBase.OnEnter(e)
+            _watermark.Visible = False
             If AutoSelectAll Then SelectAll()
         End Sub
 
