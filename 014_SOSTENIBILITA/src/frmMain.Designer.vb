@@ -924,7 +924,7 @@ Partial Class frmMain
         Me.PanelDisegno_Comandi.Margin = New System.Windows.Forms.Padding(0)
         Me.PanelDisegno_Comandi.Name = "PanelDisegno_Comandi"
         Me.PanelDisegno_Comandi.Padding = New System.Windows.Forms.Padding(2, 8, 0, 0)
-        Me.PanelDisegno_Comandi.Size = New System.Drawing.Size(48, 379)
+        Me.PanelDisegno_Comandi.Size = New System.Drawing.Size(88, 379)
         Me.PanelDisegno_Comandi.Style.Alignment = System.Drawing.StringAlignment.Center
         Me.PanelDisegno_Comandi.Style.BackColor1.Color = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
         Me.PanelDisegno_Comandi.Style.BackColor2.Color = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
@@ -957,7 +957,7 @@ Partial Class frmMain
         Me.PanelDisegno_Comandi2.Location = New System.Drawing.Point(2, 8)
         Me.PanelDisegno_Comandi2.Margin = New System.Windows.Forms.Padding(0)
         Me.PanelDisegno_Comandi2.Name = "PanelDisegno_Comandi2"
-        Me.PanelDisegno_Comandi2.Size = New System.Drawing.Size(46, 363)
+        Me.PanelDisegno_Comandi2.Size = New System.Drawing.Size(86, 363)
         Me.PanelDisegno_Comandi2.TabIndex = 1
         Me.PanelDisegno_Comandi2.WrapContents = False
         '
@@ -974,6 +974,7 @@ Partial Class frmMain
         Me.btnDisegna_Elemento.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
         Me.btnDisegna_Elemento.Location = New System.Drawing.Point(3, 3)
         Me.btnDisegna_Elemento.Name = "btnDisegna_Elemento"
+        Me.btnDisegna_Elemento.Text = "Elemento"
         Me.btnDisegna_Elemento.Size = New System.Drawing.Size(40, 31)
         Me.btnDisegna_Elemento.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_Elemento.TabIndex = 1
@@ -990,6 +991,7 @@ Partial Class frmMain
         Me.btnDisegna_Grafica.Image = Global.SOSTENIBILITA.My.Resources.Resources.palette_solid
         Me.btnDisegna_Grafica.Location = New System.Drawing.Point(3, 40)
         Me.btnDisegna_Grafica.Name = "btnDisegna_Grafica"
+        Me.btnDisegna_Grafica.Text = "Grafica"
         Me.btnDisegna_Grafica.Size = New System.Drawing.Size(40, 31)
         Me.btnDisegna_Grafica.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_Grafica.SymbolColor = System.Drawing.Color.White
@@ -1008,6 +1010,7 @@ Partial Class frmMain
         Me.btnDisegna_Snap.Image = Global.SOSTENIBILITA.My.Resources.Resources.magnet_solid
         Me.btnDisegna_Snap.Location = New System.Drawing.Point(3, 77)
         Me.btnDisegna_Snap.Name = "btnDisegna_Snap"
+        Me.btnDisegna_Snap.Text = "Snap"
         Me.btnDisegna_Snap.Size = New System.Drawing.Size(40, 31)
         Me.btnDisegna_Snap.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_Snap.SymbolColor = System.Drawing.Color.White
@@ -1303,6 +1306,7 @@ Partial Class frmMain
         Me.btnDisegna_3D.Image = Global.SOSTENIBILITA.My.Resources.Resources.cube_solid
         Me.btnDisegna_3D.Location = New System.Drawing.Point(3, 114)
         Me.btnDisegna_3D.Name = "btnDisegna_3D"
+        Me.btnDisegna_3D.Text = "3D"
         Me.btnDisegna_3D.Size = New System.Drawing.Size(40, 32)
         Me.btnDisegna_3D.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_3D.SymbolColor = System.Drawing.Color.White
@@ -1320,6 +1324,7 @@ Partial Class frmMain
         Me.btnDisegna_2D.Image = Global.SOSTENIBILITA.My.Resources.Resources._2d
         Me.btnDisegna_2D.Location = New System.Drawing.Point(3, 152)
         Me.btnDisegna_2D.Name = "btnDisegna_2D"
+        Me.btnDisegna_2D.Text = "2D"
         Me.btnDisegna_2D.Size = New System.Drawing.Size(40, 32)
         Me.btnDisegna_2D.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_2D.SymbolColor = System.Drawing.Color.White
@@ -1337,6 +1342,7 @@ Partial Class frmMain
         Me.btnDisegna_Zoom.Image = Global.SOSTENIBILITA.My.Resources.Resources.magnifying_glass_solid
         Me.btnDisegna_Zoom.Location = New System.Drawing.Point(3, 190)
         Me.btnDisegna_Zoom.Name = "btnDisegna_Zoom"
+        Me.btnDisegna_Zoom.Text = "Zoom"
         Me.btnDisegna_Zoom.Size = New System.Drawing.Size(40, 31)
         Me.btnDisegna_Zoom.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_Zoom.SymbolColor = System.Drawing.Color.White
@@ -1354,6 +1360,7 @@ Partial Class frmMain
         Me.btnDisegna_Undo.Image = Global.SOSTENIBILITA.My.Resources.Resources.undo
         Me.btnDisegna_Undo.Location = New System.Drawing.Point(3, 227)
         Me.btnDisegna_Undo.Name = "btnDisegna_Undo"
+        Me.btnDisegna_Undo.Text = "Annulla"
         Me.btnDisegna_Undo.Size = New System.Drawing.Size(40, 28)
         Me.btnDisegna_Undo.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_Undo.SymbolColor = System.Drawing.Color.White
@@ -1371,6 +1378,7 @@ Partial Class frmMain
         Me.btnDisegna_Redo.Image = Global.SOSTENIBILITA.My.Resources.Resources.redo
         Me.btnDisegna_Redo.Location = New System.Drawing.Point(3, 261)
         Me.btnDisegna_Redo.Name = "btnDisegna_Redo"
+        Me.btnDisegna_Redo.Text = "Ripeti"
         Me.btnDisegna_Redo.Size = New System.Drawing.Size(40, 28)
         Me.btnDisegna_Redo.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_Redo.SymbolColor = System.Drawing.Color.White
@@ -1389,6 +1397,7 @@ Partial Class frmMain
         Me.btnDisegna_Sfondo.Image = Global.SOSTENIBILITA.My.Resources.Resources.image_regular
         Me.btnDisegna_Sfondo.Location = New System.Drawing.Point(3, 295)
         Me.btnDisegna_Sfondo.Name = "btnDisegna_Sfondo"
+        Me.btnDisegna_Sfondo.Text = "Sfondo"
         Me.btnDisegna_Sfondo.PopupSide = DevComponents.DotNetBar.ePopupSide.Right
         Me.btnDisegna_Sfondo.ShowSubItems = False
         Me.btnDisegna_Sfondo.Size = New System.Drawing.Size(40, 28)
@@ -1427,6 +1436,7 @@ Partial Class frmMain
         Me.btnDisegna_ScattaFoto.Image = Global.SOSTENIBILITA.My.Resources.Resources.cattura
         Me.btnDisegna_ScattaFoto.Location = New System.Drawing.Point(3, 329)
         Me.btnDisegna_ScattaFoto.Name = "btnDisegna_ScattaFoto"
+        Me.btnDisegna_ScattaFoto.Text = "Foto"
         Me.btnDisegna_ScattaFoto.Size = New System.Drawing.Size(40, 31)
         Me.btnDisegna_ScattaFoto.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_ScattaFoto.SymbolColor = System.Drawing.Color.White
@@ -1466,6 +1476,7 @@ Partial Class frmMain
         Me.btnDisegna_ArchvioStrutture.FocusCuesEnabled = False
         Me.btnDisegna_ArchvioStrutture.Location = New System.Drawing.Point(0, 0)
         Me.btnDisegna_ArchvioStrutture.Name = "btnDisegna_ArchvioStrutture"
+        Me.btnDisegna_ArchvioStrutture.Text = "Strutture"
         Me.btnDisegna_ArchvioStrutture.Size = New System.Drawing.Size(33, 32)
         Me.btnDisegna_ArchvioStrutture.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnDisegna_ArchvioStrutture.Symbol = "57390"
@@ -1596,7 +1607,7 @@ Partial Class frmMain
         Me.PanelRight.Location = New System.Drawing.Point(1276, 45)
         Me.PanelRight.Name = "PanelRight"
         Me.PanelRight.Padding = New System.Windows.Forms.Padding(0, 5, 0, 0)
-        Me.PanelRight.Size = New System.Drawing.Size(46, 1019)
+        Me.PanelRight.Size = New System.Drawing.Size(100, 1019)
         Me.PanelRight.TabIndex = 2
         '
         'btnPannello_Help
@@ -1611,6 +1622,7 @@ Partial Class frmMain
         Me.btnPannello_Help.Image = Global.SOSTENIBILITA.My.Resources.Resources.info_dx
         Me.btnPannello_Help.Location = New System.Drawing.Point(0, 979)
         Me.btnPannello_Help.Name = "btnPannello_Help"
+        Me.btnPannello_Help.Text = "Aiuto"
         Me.btnPannello_Help.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Help.ShowSubItems = False
         Me.btnPannello_Help.Size = New System.Drawing.Size(46, 40)
@@ -1631,6 +1643,7 @@ Partial Class frmMain
         Me.btnPannello_Calcola.Image = Global.SOSTENIBILITA.My.Resources.Resources.calculator_solid
         Me.btnPannello_Calcola.Location = New System.Drawing.Point(0, 265)
         Me.btnPannello_Calcola.Name = "btnPannello_Calcola"
+        Me.btnPannello_Calcola.Text = "Calcola"
         Me.btnPannello_Calcola.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Calcola.ShowSubItems = False
         Me.btnPannello_Calcola.Size = New System.Drawing.Size(46, 40)
@@ -1652,6 +1665,7 @@ Partial Class frmMain
         Me.btnPannello_Livelli.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnPannello_Livelli.Location = New System.Drawing.Point(0, 225)
         Me.btnPannello_Livelli.Name = "btnPannello_Livelli"
+        Me.btnPannello_Livelli.Text = "Livelli"
         Me.btnPannello_Livelli.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Livelli.ShowSubItems = False
         Me.btnPannello_Livelli.Size = New System.Drawing.Size(46, 40)
@@ -1673,6 +1687,7 @@ Partial Class frmMain
         Me.btnPannello_Disegno.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnPannello_Disegno.Location = New System.Drawing.Point(0, 185)
         Me.btnPannello_Disegno.Name = "btnPannello_Disegno"
+        Me.btnPannello_Disegno.Text = "Disegno"
         Me.btnPannello_Disegno.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Disegno.ShowSubItems = False
         Me.btnPannello_Disegno.Size = New System.Drawing.Size(46, 40)
@@ -1693,6 +1708,7 @@ Partial Class frmMain
         Me.btnPannello_Layers.Image = Global.SOSTENIBILITA.My.Resources.Resources.ico_layers
         Me.btnPannello_Layers.Location = New System.Drawing.Point(0, 145)
         Me.btnPannello_Layers.Name = "btnPannello_Layers"
+        Me.btnPannello_Layers.Text = "Layer"
         Me.btnPannello_Layers.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Layers.ShowSubItems = False
         Me.btnPannello_Layers.Size = New System.Drawing.Size(46, 40)
@@ -1713,6 +1729,7 @@ Partial Class frmMain
         Me.btnPannello_Dettagli.Image = Global.SOSTENIBILITA.My.Resources.Resources.sliders_solid
         Me.btnPannello_Dettagli.Location = New System.Drawing.Point(0, 105)
         Me.btnPannello_Dettagli.Name = "btnPannello_Dettagli"
+        Me.btnPannello_Dettagli.Text = "Dettagli"
         Me.btnPannello_Dettagli.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Dettagli.ShowSubItems = False
         Me.btnPannello_Dettagli.Size = New System.Drawing.Size(46, 40)
@@ -1733,6 +1750,7 @@ Partial Class frmMain
         Me.btnPannello_Edificio.Image = Global.SOSTENIBILITA.My.Resources.Resources.screwdriver_wrench_solid
         Me.btnPannello_Edificio.Location = New System.Drawing.Point(0, 65)
         Me.btnPannello_Edificio.Name = "btnPannello_Edificio"
+        Me.btnPannello_Edificio.Text = "Edificio"
         Me.btnPannello_Edificio.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Edificio.ShowSubItems = False
         Me.btnPannello_Edificio.Size = New System.Drawing.Size(46, 40)
@@ -1753,6 +1771,7 @@ Partial Class frmMain
         Me.btnPannello_Progetto.Image = Global.SOSTENIBILITA.My.Resources.Resources.home
         Me.btnPannello_Progetto.Location = New System.Drawing.Point(0, 25)
         Me.btnPannello_Progetto.Name = "btnPannello_Progetto"
+        Me.btnPannello_Progetto.Text = "Progetto"
         Me.btnPannello_Progetto.Shape = New DevComponents.DotNetBar.RoundRectangleShapeDescriptor(0, 4, 0, 4)
         Me.btnPannello_Progetto.ShowSubItems = False
         Me.btnPannello_Progetto.Size = New System.Drawing.Size(46, 40)
@@ -1770,6 +1789,7 @@ Partial Class frmMain
         Me.btnPannello_Chiudi.Enabled = False
         Me.btnPannello_Chiudi.Location = New System.Drawing.Point(0, 5)
         Me.btnPannello_Chiudi.Name = "btnPannello_Chiudi"
+        Me.btnPannello_Chiudi.Text = "Chiudi"
         Me.btnPannello_Chiudi.Size = New System.Drawing.Size(46, cmbCOMMENTO)
         Me.btnPannello_Chiudi.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnPannello_Chiudi.Symbol = "57676"
@@ -1807,8 +1827,9 @@ Partial Class frmMain
         Me.btnToolbarStampa.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnToolbarStampa.Location = New System.Drawing.Point(203, 2)
         Me.btnToolbarStampa.Name = "btnToolbarStampa"
+        Me.btnToolbarStampa.Text = "Stampa"
         Me.btnToolbarStampa.ShowSubItems = False
-        Me.btnToolbarStampa.Size = New System.Drawing.Size(40, 41)
+        Me.btnToolbarStampa.Size = New System.Drawing.Size(64, 41)
         Me.btnToolbarStampa.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnToolbarStampa.SymbolColor = System.Drawing.Color.White
         Me.btnToolbarStampa.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
@@ -1829,8 +1850,9 @@ Partial Class frmMain
         Me.btnToolbarDocFoto.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnToolbarDocFoto.Location = New System.Drawing.Point(163, 2)
         Me.btnToolbarDocFoto.Name = "btnToolbarDocFoto"
+        Me.btnToolbarDocFoto.Text = "Foto"
         Me.btnToolbarDocFoto.ShowSubItems = False
-        Me.btnToolbarDocFoto.Size = New System.Drawing.Size(40, 41)
+        Me.btnToolbarDocFoto.Size = New System.Drawing.Size(64, 41)
         Me.btnToolbarDocFoto.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnToolbarDocFoto.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.buttonStampaRelazione, Me.buttonRegole, Me.buttonStampaDNSH})
         Me.btnToolbarDocFoto.SymbolColor = System.Drawing.Color.White
@@ -1863,6 +1885,7 @@ Partial Class frmMain
         Me.ButtonX1.Image = Global.SOSTENIBILITA.My.Resources.Resources.logo_green
         Me.ButtonX1.Location = New System.Drawing.Point(1170, 2)
         Me.ButtonX1.Name = "ButtonX1"
+        Me.ButtonX1.Text = "Menu"
         Me.ButtonX1.ShowSubItems = False
         Me.ButtonX1.Size = New System.Drawing.Size(152, 41)
         Me.ButtonX1.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
@@ -1881,7 +1904,8 @@ Partial Class frmMain
         Me.btnToolbarSave.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnToolbarSave.Location = New System.Drawing.Point(123, 2)
         Me.btnToolbarSave.Name = "btnToolbarSave"
-        Me.btnToolbarSave.Size = New System.Drawing.Size(40, 41)
+        Me.btnToolbarSave.Text = "Salva"
+        Me.btnToolbarSave.Size = New System.Drawing.Size(64, 41)
         Me.btnToolbarSave.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnToolbarSave.SubItemsExpandWidth = cmbCOMMENTO
         Me.btnToolbarSave.SymbolColor = System.Drawing.Color.White
@@ -1900,8 +1924,9 @@ Partial Class frmMain
         Me.btnToolbarApri.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnToolbarApri.Location = New System.Drawing.Point(83, 2)
         Me.btnToolbarApri.Name = "btnToolbarApri"
+        Me.btnToolbarApri.Text = "Apri"
         Me.btnToolbarApri.ShowSubItems = False
-        Me.btnToolbarApri.Size = New System.Drawing.Size(40, 41)
+        Me.btnToolbarApri.Size = New System.Drawing.Size(64, 41)
         Me.btnToolbarApri.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnToolbarApri.SymbolColor = System.Drawing.Color.White
         Me.btnToolbarApri.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
@@ -1919,8 +1944,9 @@ Partial Class frmMain
         Me.btnToolbarNuovo.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnToolbarNuovo.Location = New System.Drawing.Point(43, 2)
         Me.btnToolbarNuovo.Name = "btnToolbarNuovo"
+        Me.btnToolbarNuovo.Text = "Nuovo"
         Me.btnToolbarNuovo.ShowSubItems = False
-        Me.btnToolbarNuovo.Size = New System.Drawing.Size(40, 41)
+        Me.btnToolbarNuovo.Size = New System.Drawing.Size(64, 41)
         Me.btnToolbarNuovo.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnToolbarNuovo.SymbolColor = System.Drawing.Color.White
         Me.btnToolbarNuovo.SymbolSet = DevComponents.DotNetBar.eSymbolSet.Material
@@ -1939,8 +1965,9 @@ Partial Class frmMain
         Me.btnToolbar_File.ImagePosition = DevComponents.DotNetBar.eImagePosition.Bottom
         Me.btnToolbar_File.Location = New System.Drawing.Point(3, 2)
         Me.btnToolbar_File.Name = "btnToolbar_File"
+        Me.btnToolbar_File.Text = "File"
         Me.btnToolbar_File.ShowSubItems = False
-        Me.btnToolbar_File.Size = New System.Drawing.Size(40, 41)
+        Me.btnToolbar_File.Size = New System.Drawing.Size(64, 41)
         Me.btnToolbar_File.Style = DevComponents.DotNetBar.eDotNetBarStyle.Office2010
         Me.btnToolbar_File.SubItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnToolbarSave_Nuovo, Me.btnToolbarSave_Apri, Me.btnToolbarSave_ApriRecenti, Me.btnToolbarSave_Salva, Me.btnToolbarSave_SalvaConNome, Me.btnToolbarSave_SalvaConNomeEAvvia, Me.btnToolbarSave_SalvaConNomeEConverti, Me.btnToolbarSave_ImportaDXF, Me.btnToolbarSave_Importagbxml, Me.btnToolbarSave_ImportaIFC, Me.btnToolbarSave_Condividi, Me.btnToolbarSave_VideoCORSO, Me.btnToolbarSave_Note, Me.btnToolbarSave_Licenza, Me.btnToolbarSave_Esci})
         Me.btnToolbar_File.SymbolColor = System.Drawing.Color.White
@@ -2049,7 +2076,7 @@ Partial Class frmMain
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1322, 1064)
+        Me.ClientSize = New System.Drawing.Size(1322, 900)
         Me.Controls.Add(Me.SplitContainerMain)
         Me.Controls.Add(Me.PanelRight)
         Me.Controls.Add(Me.PanelToolbar)

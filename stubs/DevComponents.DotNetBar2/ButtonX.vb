@@ -32,7 +32,7 @@ Namespace DevComponents.DotNetBar
         Public Property FocusOnLeftMouseButtonDown As Boolean = True
         Private _shape As ShapeDescriptor
 
-        ' The button takes the shape's outline as its region.
+        ' The button takes the shape's outline as its region, at its size whenever that changes.
         Public Property Shape As ShapeDescriptor
             Get
                 Return _shape
@@ -42,6 +42,11 @@ Namespace DevComponents.DotNetBar
                 Region = If(value Is Nothing, Nothing, New System.Drawing.Region(value.GetShape(New System.Drawing.Rectangle(0, 0, Width, Height))))
             End Set
         End Property
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            If _shape IsNot Nothing Then Region = New System.Drawing.Region(_shape.GetShape(New System.Drawing.Rectangle(0, 0, Width, Height)))
+        End Sub
 
         Public Property Checked As Boolean
             Get
