@@ -576,6 +576,320 @@ Partial Class frmSolareTermico_11328_11300
         Me.txtVnom.Name = "txtVnom"
         Me.txtWaux_sol.Name = "txtWaux_sol"
         Me.txtds.Name = "txtds"
+        ' The pages' plain layout: each box in a row beside its caption, grids and yearly tables below; the ribbon's tabs,
+        ' bars and buttons with texts from their names.
+        Me.TabHome.Text = "Home"
+        Me.TabHome.Panel = Me.RibbonPanel1
+        Me.RibbonPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RibbonPanel1.Controls.Add(Me.RibbonBarHome_Supporto)
+        Me.RibbonBarHome_Supporto.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarHome_Supporto.AutoSize = True
+        Me.RibbonBarHome_Supporto.Text = "Supporto"
+        Me.RibbonBarHome_Supporto.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnHome_Manuale, Me.btnHome_FAQ, Me.btnHome_News})
+        Me.btnHome_Manuale.Text = "Manuale"
+        Me.btnHome_FAQ.Text = "FAQ"
+        Me.btnHome_News.Text = "News"
+        Me.RibbonPanel1.Controls.Add(Me.RibbonBarHome_Gestione)
+        Me.RibbonBarHome_Gestione.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarHome_Gestione.AutoSize = True
+        Me.RibbonBarHome_Gestione.Text = "Gestione"
+        Me.RibbonBarHome_Gestione.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnHome_Licenza, Me.btnHome_Info, Me.btnHome_InfoSistema, Me.btnHome_Opzioni})
+        Me.btnHome_Licenza.Text = "Licenza"
+        Me.btnHome_Info.Text = "Info"
+        Me.btnHome_InfoSistema.Text = "Info sistema"
+        Me.btnHome_Opzioni.Text = "Opzioni"
+        Me.RibbonPanel1.Controls.Add(Me.RibbonBarHome_File)
+        Me.RibbonBarHome_File.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarHome_File.AutoSize = True
+        Me.RibbonBarHome_File.Text = "File"
+        Me.RibbonBarHome_File.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnHome_Nuovo, Me.btnHome_Apri, Me.btnHome_Salva})
+        Me.btnHome_Nuovo.Text = "Nuovo"
+        Me.btnHome_Apri.Text = "Apri"
+        Me.btnHome_Salva.Text = "Salva"
+        Me.TABDatiGenerali.Text = "Dati generali"
+        Me.TABDatiGenerali.Panel = Me.RibbonPanel2
+        Me.RibbonPanel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RibbonPanel2.Controls.Add(Me.RibbonBarDati_Archivio)
+        Me.RibbonBarDati_Archivio.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarDati_Archivio.AutoSize = True
+        Me.RibbonBarDati_Archivio.Text = "Archivio"
+        Me.RibbonBarDati_Archivio.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnDati_Comune, Me.btnDati_Archivio})
+        Me.btnDati_Comune.Text = "Comune"
+        Me.btnDati_Archivio.Text = "Archivio"
+        Me.TabCalcolo.Text = "Calcolo"
+        Me.TabCalcolo.Panel = Me.RibbonPanel3
+        Me.RibbonPanel3.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RibbonPanel3.Controls.Add(Me.RibbonBarCalcolo_15459)
+        Me.RibbonBarCalcolo_15459.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCalcolo_15459.AutoSize = True
+        Me.RibbonBarCalcolo_15459.Text = "15459"
+        Me.RibbonBarCalcolo_15459.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCalcolo_15459})
+        Me.btnCalcolo_15459.Text = "15459"
+        Me.RibbonPanel3.Controls.Add(Me.RibbonBarCalcolo_Calcolo)
+        Me.RibbonBarCalcolo_Calcolo.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCalcolo_Calcolo.AutoSize = True
+        Me.RibbonBarCalcolo_Calcolo.Text = "Calcolo"
+        Me.RibbonBarCalcolo_Calcolo.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCalcolo_Calcola, Me.btnCalcolo_Relazione})
+        Me.btnCalcolo_Calcola.Text = "Calcola"
+        Me.btnCalcolo_Relazione.Text = "Relazione"
+        Me.TabPannello.Text = "Pannello"
+        Me.TabPannello.Panel = Me.RibbonPanel4
+        Me.RibbonPanel4.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RibbonPanel4.Controls.Add(Me.RibbonBarPannello_FabbisognoACS)
+        Me.RibbonBarPannello_FabbisognoACS.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarPannello_FabbisognoACS.AutoSize = True
+        Me.RibbonBarPannello_FabbisognoACS.Text = "Fabbisogno ACS"
+        Me.RibbonBarPannello_FabbisognoACS.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnPannello_Fabbisogni})
+        Me.btnPannello_Fabbisogni.Text = "Fabbisogni"
+        Me.RibbonPanel4.Controls.Add(Me.RibbonBarPannello_Archivio)
+        Me.RibbonBarPannello_Archivio.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarPannello_Archivio.AutoSize = True
+        Me.RibbonBarPannello_Archivio.Text = "Archivio"
+        Me.RibbonBarPannello_Archivio.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnPannello_ArchivioPannelli, Me.btnPannello_ArchivioPannelliNuovo})
+        Me.btnPannello_ArchivioPannelli.Text = "Archivio pannelli"
+        Me.btnPannello_ArchivioPannelliNuovo.Text = "Archivio pannelli nuovo"
+        Me.TabCartaSolare.Text = "Carta solare"
+        Me.TabCartaSolare.Panel = Me.RibbonPanel5
+        Me.RibbonPanel5.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RibbonPanel5.Controls.Add(Me.RibbonBarCartaSolare_Stampa)
+        Me.RibbonBarCartaSolare_Stampa.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCartaSolare_Stampa.AutoSize = True
+        Me.RibbonBarCartaSolare_Stampa.Text = "Stampa"
+        Me.RibbonBarCartaSolare_Stampa.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCartaSolare_Stampa})
+        Me.btnCartaSolare_Stampa.Text = "Stampa"
+        Me.RibbonPanel5.Controls.Add(Me.RibbonBarCartaSolare_Sfondo)
+        Me.RibbonBarCartaSolare_Sfondo.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCartaSolare_Sfondo.AutoSize = True
+        Me.RibbonBarCartaSolare_Sfondo.Text = "Sfondo"
+        Me.RibbonBarCartaSolare_Sfondo.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCartaSolare_Ruota, Me.btnCartaSolare_SpostaSfondo, Me.btnCartaSolare_EliminaSfondo, Me.btnCartaSolare_SfondoGrigio})
+        Me.btnCartaSolare_Ruota.Text = "Ruota"
+        Me.btnCartaSolare_SpostaSfondo.Text = "Sposta sfondo"
+        Me.btnCartaSolare_EliminaSfondo.Text = "Elimina sfondo"
+        Me.btnCartaSolare_SfondoGrigio.Text = "Sfondo grigio"
+        Me.RibbonPanel5.Controls.Add(Me.RibbonBarCartaSolare_Opzioni)
+        Me.RibbonBarCartaSolare_Opzioni.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCartaSolare_Opzioni.AutoSize = True
+        Me.RibbonBarCartaSolare_Opzioni.Text = "Opzioni"
+        Me.RibbonBarCartaSolare_Opzioni.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCartaSolare_Rettangolare, Me.btnCartaSolare_Circolare, Me.btnCartaSolare_3D})
+        Me.btnCartaSolare_Rettangolare.Text = "Rettangolare"
+        Me.btnCartaSolare_Circolare.Text = "Circolare"
+        Me.btnCartaSolare_3D.Text = "3D"
+        Me.RibbonPanel5.Controls.Add(Me.RibbonBarCartaSolare_Ostacoli)
+        Me.RibbonBarCartaSolare_Ostacoli.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCartaSolare_Ostacoli.AutoSize = True
+        Me.RibbonBarCartaSolare_Ostacoli.Text = "Ostacoli"
+        Me.RibbonBarCartaSolare_Ostacoli.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCartaSolare_OstacoloRettangolare, Me.btnCartaSolare_OstacoloPoligonale, Me.btnCartaSolare_Modifica, Me.btnCartaSolare_Elimina})
+        Me.btnCartaSolare_OstacoloRettangolare.Text = "Ostacolo rettangolare"
+        Me.btnCartaSolare_OstacoloPoligonale.Text = "Ostacolo poligonale"
+        Me.btnCartaSolare_Modifica.Text = "Modifica"
+        Me.btnCartaSolare_Elimina.Text = "Elimina"
+        Me.RibbonPanel5.Controls.Add(Me.RibbonBarCartaSolare_Strumenti)
+        Me.RibbonBarCartaSolare_Strumenti.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RibbonBarCartaSolare_Strumenti.AutoSize = True
+        Me.RibbonBarCartaSolare_Strumenti.Text = "Strumenti"
+        Me.RibbonBarCartaSolare_Strumenti.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnCartaSolare_Seleziona, Me.btnCartaSolare_Pan, Me.btnCartaSolare_ZoomTutto, Me.btnCartaSolare_ZoomFinestra, Me.btnCartaSolare_Undo, Me.btnCartaSolare_ReDo})
+        Me.btnCartaSolare_Seleziona.Text = "Seleziona"
+        Me.btnCartaSolare_Pan.Text = "Pan"
+        Me.btnCartaSolare_ZoomTutto.Text = "Zoom tutto"
+        Me.btnCartaSolare_ZoomFinestra.Text = "Zoom finestra"
+        Me.btnCartaSolare_Undo.Text = "Undo"
+        Me.btnCartaSolare_ReDo.Text = "Re do"
+        Me.TabFabbisogni.Text = "Fabbisogni"
+        Me.TabFabbisogni.Panel = Me.RibbonPanel6
+        Me.RibbonPanel6.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.btnTop_Nuovo.Text = "Nuovo"
+        Me.btnTop_Apri.Text = "Apri"
+        Me.btnTop_Salva.Text = "Salva"
+        Me.btnTop_calcola.Text = "Calcola"
+        Me.RibbonControl1.QuickToolbarItems.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.btnTop_Nuovo, Me.btnTop_Apri, Me.btnTop_Salva, Me.btnTop_calcola})
+        Me.PanelPannello.Controls.Add(Me.Label2)
+        Me.Label2.Text = "Collettore"
+        Me.Label2.SetBounds(8, 11, 240, 20)
+        Me.PanelPannello.Controls.Add(Me.cmbCollettore)
+        Me.cmbCollettore.SetBounds(254, 8, 360, 24)
+        Me.PanelPannello.Controls.Add(Me.Label4)
+        Me.Label4.Text = "Numero di file"
+        Me.Label4.SetBounds(8, 41, 240, 20)
+        Me.PanelPannello.Controls.Add(Me.cmbNumFile)
+        Me.cmbNumFile.SetBounds(254, 38, 120, 24)
+        Me.PanelPannello.Controls.Add(Me.Label5)
+        Me.Label5.Text = "Riflettanza del suolo"
+        Me.Label5.SetBounds(8, 71, 240, 20)
+        Me.PanelPannello.Controls.Add(Me.txtRiflettanza)
+        Me.txtRiflettanza.SetBounds(254, 68, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.butSelezionaRiflettanza)
+        Me.butSelezionaRiflettanza.Text = "Seleziona"
+        Me.butSelezionaRiflettanza.SetBounds(360, 68, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.Label6)
+        Me.Label6.Text = "Rendimento del circuito (eta loop)"
+        Me.Label6.SetBounds(8, 101, 240, 20)
+        Me.PanelPannello.Controls.Add(Me.txtEtaLoop)
+        Me.txtEtaLoop.SetBounds(254, 98, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.butCalcolaEtaLoop)
+        Me.butCalcolaEtaLoop.Text = "Calcola"
+        Me.butCalcolaEtaLoop.SetBounds(360, 98, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.Label7)
+        Me.Label7.Text = "Trasmittanza del circuito (U loop)"
+        Me.Label7.SetBounds(8, 131, 240, 20)
+        Me.PanelPannello.Controls.Add(Me.txtULoop)
+        Me.txtULoop.SetBounds(254, 128, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.butCalcolaULoop)
+        Me.butCalcolaULoop.Text = "Calcola"
+        Me.butCalcolaULoop.SetBounds(360, 128, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.Label8)
+        Me.Label8.Text = "Ust"
+        Me.Label8.SetBounds(8, 161, 240, 20)
+        Me.PanelPannello.Controls.Add(Me.txtUst)
+        Me.txtUst.SetBounds(254, 158, 100, 24)
+        Me.PanelPannello.Controls.Add(Me.chkCalcolaAreaMinimaNecessaria)
+        Me.chkCalcolaAreaMinimaNecessaria.Text = "Calcola l'area minima necessaria"
+        Me.chkCalcolaAreaMinimaNecessaria.SetBounds(8, 188, 360, 24)
+        Me.PanelPannello.Controls.Add(Me.gridPannelli)
+        Me.gridPannelli.SetBounds(8, 218, 760, 260)
+        Me.PanelFabbisogni.Controls.Add(Me.Label9)
+        Me.Label9.Text = "Servizio"
+        Me.Label9.SetBounds(8, 11, 200, 20)
+        Me.PanelFabbisogni.Controls.Add(Me.cmbACS_Riscaldamento)
+        Me.cmbACS_Riscaldamento.SetBounds(214, 8, 300, 24)
+        Me.PanelFabbisogni.Controls.Add(Me.Label10)
+        Me.Label10.Text = "Tipo di sistema"
+        Me.Label10.SetBounds(8, 41, 200, 20)
+        Me.PanelFabbisogni.Controls.Add(Me.cmbTipoDiSistema)
+        Me.cmbTipoDiSistema.SetBounds(214, 38, 300, 24)
+        Me.PanelFabbisogni.Controls.Add(Me.Label11)
+        Me.Label11.Text = "Configurazione impianto"
+        Me.Label11.SetBounds(8, 71, 200, 20)
+        Me.PanelFabbisogni.Controls.Add(Me.cmbConfigurazioneImpianto)
+        Me.cmbConfigurazioneImpianto.SetBounds(214, 68, 300, 24)
+        Me.PanelFabbisogni.Controls.Add(Me.TabControl1)
+        Me.TabControl1.SetBounds(8, 98, 900, 560)
+        Me.TabControl1.Controls.Add(Me.TabPageACS)
+        Me.TabControl1.Controls.Add(Me.TabPageRISC)
+        Me.TabControl1.Controls.Add(Me.TabPageAccumulo)
+        Me.TabPageACS.Text = "Acqua calda sanitaria"
+        Me.TabPageRISC.Text = "Riscaldamento"
+        Me.TabPageAccumulo.Text = "Accumulo"
+        Me.TabPageACS.AutoScroll = True
+        Me.TabPageRISC.AutoScroll = True
+        Me.TabPageAccumulo.AutoScroll = True
+        Me.TabPageACS.Controls.Add(Me.Label12)
+        Me.Label12.Text = "Fabbisogno di acqua calda"
+        Me.Label12.SetBounds(8, 11, 200, 20)
+        Me.TabPageACS.Controls.Add(Me.cmbACS)
+        Me.cmbACS.SetBounds(214, 8, 300, 24)
+        Me.TabPageACS.Controls.Add(Me.CtrDatiAnnualiACS1)
+        Me.CtrDatiAnnualiACS1.SetBounds(8, 38, 500, 310)
+        Me.TabPageACS.Controls.Add(Me.Label13)
+        Me.Label13.Text = "Frazione solare"
+        Me.Label13.SetBounds(8, 359, 200, 20)
+        Me.TabPageACS.Controls.Add(Me.cmbFrazACS)
+        Me.cmbFrazACS.SetBounds(214, 356, 300, 24)
+        Me.TabPageACS.Controls.Add(Me.Label15)
+        Me.Label15.Text = "Frazione dell'anno"
+        Me.Label15.SetBounds(8, 389, 200, 20)
+        Me.TabPageACS.Controls.Add(Me.txtFrazioneFAnno_ACS)
+        Me.txtFrazioneFAnno_ACS.SetBounds(214, 386, 80, 24)
+        Me.TabPageACS.Controls.Add(Me.CtrDatiAnnualiFrazACS1)
+        Me.CtrDatiAnnualiFrazACS1.SetBounds(8, 416, 500, 310)
+        Me.TabPageRISC.Controls.Add(Me.Label34)
+        Me.Label34.Text = "Fabbisogno di riscaldamento"
+        Me.Label34.SetBounds(8, 11, 200, 20)
+        Me.TabPageRISC.Controls.Add(Me.cmbRISC)
+        Me.cmbRISC.SetBounds(214, 8, 300, 24)
+        Me.TabPageRISC.Controls.Add(Me.CtrDatiAnnualiRISC1)
+        Me.CtrDatiAnnualiRISC1.SetBounds(8, 38, 500, 310)
+        Me.TabPageRISC.Controls.Add(Me.Label35)
+        Me.Label35.Text = "Frazione dell'anno"
+        Me.Label35.SetBounds(8, 359, 200, 20)
+        Me.TabPageRISC.Controls.Add(Me.txtFrazioneFAnno_RISC)
+        Me.txtFrazioneFAnno_RISC.SetBounds(214, 356, 80, 24)
+        Me.TabPageRISC.Controls.Add(Me.CtrDatiAnnualiRiscFraz1)
+        Me.CtrDatiAnnualiRiscFraz1.SetBounds(8, 386, 500, 310)
+        Me.TabPageAccumulo.Controls.Add(Me.Label36)
+        Me.Label36.Text = "Volume nominale"
+        Me.Label36.SetBounds(8, 11, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtVnom)
+        Me.txtVnom.SetBounds(234, 8, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.chkCalcoloAutomaticoAccumulo)
+        Me.chkCalcoloAutomaticoAccumulo.Text = "Calcolo automatico dell'accumulo"
+        Me.chkCalcoloAutomaticoAccumulo.SetBounds(8, 38, 360, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label37)
+        Me.Label37.Text = "Volume di back-up"
+        Me.Label37.SetBounds(8, 71, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtVbu)
+        Me.txtVbu.SetBounds(234, 68, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label38)
+        Me.Label38.Text = "Ubicazione dell'accumulo"
+        Me.Label38.SetBounds(8, 101, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.cmbUbicazioneAccumulo)
+        Me.cmbUbicazioneAccumulo.SetBounds(234, 98, 300, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label39)
+        Me.Label39.Text = "Temperatura ambiente"
+        Me.Label39.SetBounds(8, 131, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtTeta_a)
+        Me.txtTeta_a.SetBounds(234, 128, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label40)
+        Me.Label40.Text = "Spessore isolante"
+        Me.Label40.SetBounds(8, 161, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtSs)
+        Me.txtSs.SetBounds(234, 158, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label41)
+        Me.Label41.Text = "Conduttività isolante"
+        Me.Label41.SetBounds(8, 191, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtLambda_s)
+        Me.txtLambda_s.SetBounds(234, 188, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label42)
+        Me.Label42.Text = "Diametro"
+        Me.Label42.SetBounds(8, 221, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtds)
+        Me.txtds.SetBounds(234, 218, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label43)
+        Me.Label43.Text = "Temperatura accumulo"
+        Me.Label43.SetBounds(8, 251, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtTeta_s)
+        Me.txtTeta_s.SetBounds(234, 248, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label44)
+        Me.Label44.Text = "K boll"
+        Me.Label44.SetBounds(8, 281, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtKboll)
+        Me.txtKboll.SetBounds(234, 278, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.chkRicavaKboll)
+        Me.chkRicavaKboll.Text = "Ricava K boll"
+        Me.chkRicavaKboll.SetBounds(8, 308, 360, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label50)
+        Me.Label50.Text = "Isolamento"
+        Me.Label50.SetBounds(8, 341, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.cmbIsolamento)
+        Me.cmbIsolamento.SetBounds(234, 338, 300, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label51)
+        Me.Label51.Text = "Circolazione"
+        Me.Label51.SetBounds(8, 371, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.cmbCircolazione)
+        Me.cmbCircolazione.SetBounds(234, 368, 300, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.chkCircolatoreAmbieneRiscaldato)
+        Me.chkCircolatoreAmbieneRiscaldato.Text = "Circolatore in ambiente riscaldato"
+        Me.chkCircolatoreAmbieneRiscaldato.SetBounds(8, 398, 360, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.Label54)
+        Me.Label54.Text = "Potenza ausiliari"
+        Me.Label54.SetBounds(8, 431, 220, 20)
+        Me.TabPageAccumulo.Controls.Add(Me.txtWaux_sol)
+        Me.txtWaux_sol.SetBounds(234, 428, 100, 24)
+        Me.TabPageAccumulo.Controls.Add(Me.butCalcolaWaux_sol)
+        Me.butCalcolaWaux_sol.Text = "Calcola"
+        Me.butCalcolaWaux_sol.SetBounds(340, 428, 100, 24)
+        Me.PanelRisultati.Controls.Add(Me.CtrRisultati)
+        Me.CtrRisultati.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.PanelPannello.AutoScroll = True
+        Me.PanelFabbisogni.AutoScroll = True
+        Me.PanelCartaSolare2.Controls.Add(Me.FlowLayoutPanelCartaSolare)
+        Me.FlowLayoutPanelCartaSolare.Dock = System.Windows.Forms.DockStyle.Top
+        Me.FlowLayoutPanelCartaSolare.Height = 30
+        Me.FlowLayoutPanelCartaSolare.Controls.Add(Me.RadioButtonSunChart_Cilindrica)
+        Me.RadioButtonSunChart_Cilindrica.Text = "Cilindrica"
+        Me.FlowLayoutPanelCartaSolare.Controls.Add(Me.RadioButtonSunChart_Circolare)
+        Me.RadioButtonSunChart_Circolare.Text = "Circolare"
+        Me.FlowLayoutPanelCartaSolare.Controls.Add(Me.RadioButtonSunChart_3D)
+        Me.RadioButtonSunChart_3D.Text = "3D"
         Me.SuspendLayout()
         Me.RibbonControl1.Controls.AddRange(New System.Windows.Forms.Control() {Me.RibbonPanel1, Me.RibbonPanel2, Me.RibbonPanel3, Me.RibbonPanel4, Me.RibbonPanel5, Me.RibbonPanel6})
         Me.RibbonControl1.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.TabHome, Me.TABDatiGenerali, Me.TabPannello, Me.TabFabbisogni, Me.TabCalcolo, Me.TabCartaSolare})
