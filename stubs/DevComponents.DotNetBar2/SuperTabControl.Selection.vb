@@ -18,12 +18,15 @@ Namespace DevComponents.DotNetBar
             Return SelectedTabIndex = i
         End Function
 
-        ' Tab texts may come after the tabs (from resources): the strip is drawn again when the control is shown; a strip on the left or right runs top-down.
+        ' Tab texts may come after the tabs (from resources): the strip is drawn again when the control is shown; a strip on the left or right runs top-down beside the panels.
         Protected Overrides Sub OnCreateControl()
             MyBase.OnCreateControl()
             If TabAlignment = eTabStripAlignment.Left OrElse TabAlignment = eTabStripAlignment.Right Then
                 strip.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
-                strip.Dock = System.Windows.Forms.DockStyle.Fill
+                strip.WrapContents = False
+                strip.AutoScroll = True
+                strip.Dock = If(TabAlignment = eTabStripAlignment.Left, System.Windows.Forms.DockStyle.Left, System.Windows.Forms.DockStyle.Right)
+                strip.Width = 220
             End If
             ShowTabs()
         End Sub

@@ -18,7 +18,9 @@ Namespace DevComponents.DotNetBar
             strip.Controls.Clear()
             For Each i As BaseItem In Tabs
                 Dim item As BaseItem = i
-                Dim b As New System.Windows.Forms.Button With {.Text = i.Text, .AutoSize = True, .Visible = i.Visible}
+                ' a tab's text may carry DotNetBar's markup (<b>, <br/>, <font ...>): shown as its plain words
+                Dim testo = System.Text.RegularExpressions.Regex.Replace(If(i.Text, "").Replace("<br/>", " "), "<[^>]+>", "")
+                Dim b As New System.Windows.Forms.Button With {.Text = testo, .AutoSize = True, .Visible = i.Visible}
                 AddHandler b.Click, Sub()
                                         Dim t = TryCast(item, SuperTabItem)
                                         If t IsNot Nothing Then SelectedTab = t Else item.RaiseClick()

@@ -60,6 +60,34 @@ Public Class PraticaAntincendioTests
         Assert.NotEmpty(Antincendio.clPratica.Archivio.Sezioni)
     End Sub
 
+    ' A new case for activity 74 opens in the main window's pages: choosing the first section's page shows its panel,
+    ' loaded (the pages' control reads the chosen page's panel as soon as the choice changes).
+    <Fact>
+    Public Sub PaginaSezione_SceltaSiApre()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pagine_" & Guid.NewGuid().ToString("N"))).FullName
+        IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi())
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.CreaPrototipo()
+        Antincendio.clPratica.Nuovo()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Antincendio.clPratica.Archivio.Pratica.WriteOnDB()
+        Dim sezioni = TERMOLOG.Archivi.Antincendio.HelperAntincendio.SezioneDefault(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74)
+        sezioni.SettaConnessione(TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.ConnectionRelazione)
+        TERMOLOG.Archivi.Antincendio.HelperAntincendio.AbilitaSezioni(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, Antincendio.clPratica.Archivio.Pratica.CompilazioneSezione, sezioni)
+        sezioni.WriteOnDB(Nothing)
+        Antincendio.clPratica.Archivio.Sezioni.ReadFromDB()
+
+        Using f As New Form, moduli As New Antincendio.ctrModuli With {.Dock = DockStyle.Fill}
+            f.Controls.Add(moduli)
+            f.Show()
+            moduli.New_Load()
+            moduli.Tab.SelectedTabIndex = 1
+            Assert.NotNull(moduli.SelectedTab.Controllo)
+            Assert.True(moduli.SelectedTab.Controllo.Loaded)
+            f.Close()
+        End Using
+    End Sub
+
     ' The fire load of an 800 m2 compartment (class II, hydrants inside and outside, alarm) holding
     ' 50 t of wood at 17.5 MJ/kg: the results page of the wizard computes qf = 875 MJ/m2 and
     ' qf,d = 1.2 * 1.0 * 0.8 * 0.85 * 875 = 714 MJ/m2, which asks for R60.

@@ -1,8 +1,8 @@
 Namespace Controlli
 
     ''' <summary>
-    ''' Pannello a schede (Tab): AddTabPage aggiunge una scheda; alla prima scelta SettaControllo crea il suo pannello,
-    ''' che si carica (New_Load). Cambiando scheda passano OnTabChanging (che può annullare) e OnTabChanged.
+    ''' Pannello a schede (Tab): AddTabPage aggiunge una scheda; alla prima scelta SettaControllo crea il suo pannello
+    ''' (prima che OnTabChanged ne senta), che poi si carica (New_Load). Cambiando scheda passano OnTabChanging (che può annullare) e OnTabChanged.
     ''' </summary>
     Public Class LogicalTabControl
         Inherits LogicalUserControl
@@ -12,7 +12,10 @@ Namespace Controlli
         Public Sub New()
             Controls.Add(Tab)
             AddHandler Tab.SelectedTabChanging, Sub(s, e) OnTabChanging(e)
-            AddHandler Tab.SelectedTabChanged, Sub(s, e) OnTabChanged(e)
+            AddHandler Tab.SelectedTabChanged, Sub(s, e)
+                                                   CreaControllo(TryCast(e.NewValue, SuperTabPage))
+                                                   OnTabChanged(e)
+                                               End Sub
         End Sub
 
         Public Property TabAlignment As DevComponents.DotNetBar.eTabStripAlignment
@@ -43,14 +46,19 @@ Namespace Controlli
         Protected Overridable Sub OnTabChanging(ByVal e As DevComponents.DotNetBar.SuperTabStripSelectedTabChangingEventArgs)
         End Sub
 
-        Protected Overridable Sub OnTabChanged(ByVal e As DevComponents.DotNetBar.SuperTabStripSelectedTabChangedEventArgs)
-            Dim p = TryCast(e.NewValue, SuperTabPage)
+        ' The chosen page's panel exists before the derived controls hear of the change (they read its state).
+        Private Sub CreaControllo(ByVal p As SuperTabPage)
             If p Is Nothing OrElse p.Controllo IsNot Nothing Then Exit Sub
             p.Controllo = SettaControllo(Tab.Tabs.IndexOf(p))
             p.Controllo.Dock = DockStyle.Fill
             p.AttachedControl = p.Controllo
             Tab.Controls.Add(p.Controllo)
             p.Controllo.BringToFront()
+        End Sub
+
+        Protected Overridable Sub OnTabChanged(ByVal e As DevComponents.DotNetBar.SuperTabStripSelectedTabChangedEventArgs)
+            Dim p = TryCast(e.NewValue, SuperTabPage)
+            If p Is Nothing OrElse p.Controllo Is Nothing OrElse p.Controllo.Loaded Then Exit Sub
             p.Controllo.New_Load()
         End Sub
 
