@@ -1,4 +1,5 @@
 ' Stand-in for DevComponents.DotNetBar.Controls.ComboTree: a drop-down list of tree nodes; SelectedIndex runs over Nodes.
+' The list follows Nodes when a node is chosen and when it drops down (nodes added after it was filled show there).
 Namespace DevComponents.DotNetBar.Controls
     Public Class ComboTree
         Inherits System.Windows.Forms.ComboBox
@@ -41,9 +42,15 @@ Namespace DevComponents.DotNetBar.Controls
                 Return If(SelectedIndex >= 0 AndAlso SelectedIndex < Nodes.Count, Nodes(SelectedIndex), Nothing)
             End Get
             Set(value As DevComponents.AdvTree.Node)
+                If Items.Count <> Nodes.Count Then RefreshItems()
                 SelectedIndex = Nodes.IndexOf(value)
             End Set
         End Property
+
+        Protected Overrides Sub OnDropDown(e As EventArgs)
+            If Items.Count <> Nodes.Count Then RefreshItems()
+            MyBase.OnDropDown(e)
+        End Sub
 
         ' The drop-down list closed.
         Public Event PopupClose As EventHandler
