@@ -51,12 +51,7 @@ Namespace DevComponents.DotNetBar
                                         If Not c.Cancel Then RaiseEvent BackButtonClick(Me, c)
                                         If Not c.Cancel Then Move(-1, eWizardPageChangeSource.BackButton)
                                     End Sub
-            AddHandler _next.Click, Sub()
-                                        Dim c As New System.ComponentModel.CancelEventArgs()
-                                        If _selected IsNot Nothing Then _selected.OnNextButtonClick(c)
-                                        If Not c.Cancel Then RaiseEvent NextButtonClick(Me, c)
-                                        If Not c.Cancel Then Move(1, eWizardPageChangeSource.NextButton)
-                                    End Sub
+            AddHandler _next.Click, Sub() Avanti(eWizardPageChangeSource.NextButton)
             AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
             AddHandler _help.Click, Sub()
@@ -86,8 +81,16 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
+        ' As a click on Next: the page and the wizard hear NextButtonClick (which may cancel) before the move.
         Public Sub NavigateNext()
-            Move(1, eWizardPageChangeSource.Code)
+            Avanti(eWizardPageChangeSource.Code)
+        End Sub
+
+        Private Sub Avanti(source As eWizardPageChangeSource)
+            Dim c As New System.ComponentModel.CancelEventArgs()
+            If _selected IsNot Nothing Then _selected.OnNextButtonClick(c)
+            If Not c.Cancel Then RaiseEvent NextButtonClick(Me, c)
+            If Not c.Cancel Then Move(1, source)
         End Sub
 
         ' As a click on Finish.

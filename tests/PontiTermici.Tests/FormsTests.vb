@@ -81,6 +81,30 @@ Public Class FormsTests
         t.Dispose()
     End Sub
 
+    ' archetype wizard: choosing a tile moves on to the structure page set up for that archetype, its walls listed
+    ' from the archive and the first one chosen (choosing a tile moves on as the Next button does)
+    <Fact>
+    Public Sub WizardArchetipoPreparaLaStruttura()
+        Dim archivio = IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi()).FullName, "archiviogenerale.sdf")
+        If Not IO.File.Exists(archivio) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), archivio)
+        TERMOLOG.Archivi.Globale.opacheRetrieveFromDB(archivio, Nothing)
+        Dim campo = Function(o As Object, nome As String) o.GetType().GetProperty(nome, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o)
+        Using w As New frmWizard With {.nomeDB = archivio}
+            w.Show()
+            Dim fine = Now.AddSeconds(20)
+            Do Until CType(campo(w, "Wizard1"), DevComponents.DotNetBar.Wizard).Enabled OrElse Now > fine
+                Application.DoEvents()
+            Loop
+            Dim tessera = campo(w, "btnPareteConPilastro")
+            GetType(frmWizard).GetMethod("CtrWizard_Archetipo1_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(w, New Object() {tessera, EventArgs.Empty})
+            Dim strutture = CType(campo(w, "ctrWizard_Strutture1"), ctrWizard_Strutture)
+            Assert.Same(campo(w, "WizardPageStrutturaPrincipale"), CType(campo(w, "Wizard1"), DevComponents.DotNetBar.Wizard).SelectedPage)
+            Assert.Equal(Global.PONTITERMICI.My.Resources.Resources.Parete_principale, strutture.LabelStruttura1)
+            Assert.Equal(1, strutture.Id1)
+            w.Close()
+        End Using
+    End Sub
+
     ' save and reopen: the drawing writes the bridge into the project's XML and reads it back as a new model
     <Fact>
     Public Sub BridgeSavedAndReopened()
