@@ -135,7 +135,8 @@ Partial Public Class frm_Comune
 
     initExpandable(ExpandablePaneldatiClimaticiMensili_Tailored)
     initExpandable(ExpandablePaneldatiClimaticiOrari_Tailored)
-    txtComune.ReadOnly = True
+    ' The name is the record's own; a municipality the report does not hold yet is named here, as it is entered.
+    txtComune.ReadOnly = (comune.ID > 0)
     txtComune.ButtonCustom.Visible = True
     txtComune.ButtonCustom.Image = My.Resources.localizza_16
     txtComune.ButtonCustom.Tooltip = "Visualizza il comune sulla mappa"
