@@ -50,11 +50,14 @@ Namespace DevComponents.AdvTree
         Public Property AllowUserToResizeColumns As Boolean = True
         Public Property AllowUserToReorderColumns As Boolean = True
 
+        ' On by default, as in AdvTree: a node dragged out of the tree carries itself (OnItemDrag).
+        Private _dragDropEnabled As Boolean = True
         Public Property DragDropEnabled As Boolean
             Get
-                Return AllowDrop
+                Return _dragDropEnabled
             End Get
             Set(value As Boolean)
+                _dragDropEnabled = value
                 AllowDrop = value
             End Set
         End Property
