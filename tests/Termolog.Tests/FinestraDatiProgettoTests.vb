@@ -55,6 +55,8 @@ Public Class FinestraDatiProgettoTests
     Private Shared Sub ComuneDallaFinestra(nome As String, regione As Integer, sigla As String)
         Using c As New ArchiviUI.Comune.frm_Comune(nome)
             Esegui(c, "frm_Comune_Load", Nothing, EventArgs.Empty)
+            ' a municipality the report does not hold yet is named in the editor's own box
+            Assert.False(CType(Campo(c, "txtComune"), TextBox).ReadOnly)
             Campo(c, "txtComune").Text = nome
             If regione > 0 Then
                 Campo(c, "chkItalia").Checked = True
@@ -70,6 +72,9 @@ Public Class FinestraDatiProgettoTests
             Campo(c, "cmbZonaVento").SelectedIndex = 1
             Campo(c, "cmbDirezioneVento").SelectedIndex = 0
             Esegui(c, "DatiClimatici_CreaControlli", False, False)
+            ' the monthly grid's rows are on screen: its panel is as high as the grid
+            Dim ctrMensili = CType(Campo(c, "CtrComune_DatiClimatici1"), Control)
+            Assert.True(ctrMensili.Height >= CType(Campo(ctrMensili, "Tabella2013"), Control).Bottom)
             Dim mensili = Campo(Campo(c, "CtrComune_DatiClimatici1"), "Tabella2013")
             For m = 1 To 12
                 mensili(1, m).CellValue = Te(m - 1).ToString()
