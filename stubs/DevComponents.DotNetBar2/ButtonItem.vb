@@ -49,6 +49,8 @@ Namespace DevComponents.DotNetBar
         Public Sub PopupMenu(screenPoint As System.Drawing.Point)
             ClosePopup()
             RaiseEvent PopupShowing(Me, EventArgs.Empty)
+            ' raised before the entries are made: its handlers give the sub-items their texts
+            RaiseEvent ExpandChange(Me, EventArgs.Empty)
             Dim dd As New System.Windows.Forms.ToolStripDropDown()
             For Each item As BaseItem In SubItems
                 Dim it As BaseItem = item
@@ -56,7 +58,9 @@ Namespace DevComponents.DotNetBar
                 If host IsNot Nothing AndAlso host.Control IsNot Nothing Then
                     dd.Items.Add(New System.Windows.Forms.ToolStripControlHost(host.Control))
                 ElseIf it.Visible Then
-                    dd.Items.Add(it.Text, Nothing, Sub() it.RaiseClick())
+                    ' a text in markup (<br/>, <font>...) shown as its plain words
+                    Dim testo = System.Text.RegularExpressions.Regex.Replace(If(it.Text, ""), "<br\s*/?>", " - ", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                    dd.Items.Add(System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", "")), Nothing, Sub() it.RaiseClick())
                 End If
             Next
             AddHandler dd.Closing, Sub(s, e)
@@ -71,7 +75,6 @@ Namespace DevComponents.DotNetBar
                                   End Sub
             _popup = dd
             dd.Show(screenPoint)
-            RaiseEvent ExpandChange(Me, EventArgs.Empty)
         End Sub
 
         Public Sub ClosePopup()

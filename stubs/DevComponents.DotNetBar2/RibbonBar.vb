@@ -57,7 +57,11 @@ Namespace DevComponents.DotNetBar
                 Dim img As System.Drawing.Image = bi.Image
                 If img Is Nothing AndAlso Images IsNot Nothing AndAlso bi.ImageIndex >= 0 AndAlso bi.ImageIndex < Images.Images.Count Then img = Images.Images(bi.ImageIndex)
                 Dim b As New System.Windows.Forms.Button With {.Text = Caption(item), .Tag = item, .Image = img, .AutoSize = True, .TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText}
-                AddHandler b.Click, Sub() item.RaiseClick()
+                AddHandler b.Click, Sub()
+                                        item.RaiseClick()
+                                        ' AutoExpandOnClick: the click opens the button's sub-items under it
+                                        If bi.AutoExpandOnClick AndAlso bi.SubItems.Count > 0 Then bi.PopupMenu(b.PointToScreen(New System.Drawing.Point(0, b.Height)))
+                                    End Sub
                 c = b
             Else
                 c = New System.Windows.Forms.Label With {.Text = item.Text, .AutoSize = True, .Tag = item}
