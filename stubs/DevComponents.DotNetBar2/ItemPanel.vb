@@ -54,13 +54,39 @@ Namespace DevComponents.DotNetBar
         Private Sub ShowItems()
             Controls.Clear()
             For Each i As BaseItem In Items
-                Dim item As BaseItem = i
-                Dim b As New System.Windows.Forms.Button With {.Text = i.Text, .Visible = i.Visible, .Margin = New System.Windows.Forms.Padding(ItemSpacing)}
-                Dim bi = TryCast(i, ButtonItem)
-                If bi IsNot Nothing AndAlso bi.Image IsNot Nothing Then b.Image = bi.Image : b.Size = bi.Image.Size + New System.Drawing.Size(8, 8)
-                AddHandler b.Click, Sub() item.RaiseClick()
-                Controls.Add(b)
+                Controls.Add(ItemControl(i))
             Next
+        End Sub
+
+        ' A button for an item; an item container (017's archive tiles) a row of its items' buttons.
+        Private Function ItemControl(item As BaseItem) As System.Windows.Forms.Control
+            If TypeOf item Is ItemContainer Then
+                Dim riga As New System.Windows.Forms.FlowLayoutPanel With {.AutoSize = True, .MaximumSize = New System.Drawing.Size(DirectCast(item, ItemContainer).FixedSize.Width, 0)}
+                For Each s As BaseItem In item.SubItems
+                    riga.Controls.Add(ItemControl(s))
+                Next
+                Return riga
+            End If
+            Dim b As New System.Windows.Forms.Button With {.Text = Caption(item), .Visible = item.Visible, .Margin = New System.Windows.Forms.Padding(ItemSpacing)}
+            Dim bi = TryCast(item, ButtonItem)
+            If bi IsNot Nothing AndAlso bi.Image IsNot Nothing Then b.Image = bi.Image : b.Size = bi.Image.Size + New System.Drawing.Size(8, 8)
+            If TypeOf item Is Metro.MetroTileItem Then b.AutoSize = True
+            AddHandler b.Click, Sub() item.RaiseClick()
+            Return b
+        End Function
+
+        ' A tile is captioned by its title where it has no text.
+        Private Shared Function Caption(item As BaseItem) As String
+            Dim tile = TryCast(item, Metro.MetroTileItem)
+            If String.IsNullOrEmpty(item.Text) AndAlso tile IsNot Nothing Then Return tile.TitleText
+            Return item.Text
+        End Function
+
+        ' The designer fills a container after adding it and the window gives the tiles their titles later: the panel shows
+        ' its items anew as it is shown.
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible Then ShowItems()
         End Sub
 
         Public Sub RecalcLayout()
