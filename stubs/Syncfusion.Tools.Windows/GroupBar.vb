@@ -24,7 +24,14 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property BorderColor As System.Drawing.Color
 
         Public Sub New()
-            AddHandler GroupBarItems.CollectionChanged, Sub() Disponi()
+            AddHandler GroupBarItems.CollectionChanged, Sub(s, e)
+                                                            If e.NewItems IsNot Nothing Then
+                                                                For Each it As GroupBarItem In e.NewItems
+                                                                    AddHandler it.ClientChanged, Sub(x, a) If _selected >= 0 AndAlso _selected < GroupBarItems.Count AndAlso GroupBarItems(_selected) Is x Then Disponi()
+                                                                Next
+                                                            End If
+                                                            Disponi()
+                                                        End Sub
         End Sub
 
         Public Property SelectedItem As Integer

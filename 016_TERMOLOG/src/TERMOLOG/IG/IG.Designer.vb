@@ -318,16 +318,16 @@ Partial Public Class IG
     Private Sempreverde2D As WW.Math.Geometry.Polygon2D
     Private caducifoglie2D As WW.Math.Geometry.Polygon2D
     Private colonnina2D As WW.Math.Geometry.Polygon2D
-    Private GroupBarDestra As Syncfusion.Windows.Forms.Tools.GroupBar
-    Private GroupBarItemEdificio As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemDXFDWG As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemLayers As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemVisualizzazione As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemProprieta As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemInserisci As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemViste As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemRisultati As Syncfusion.Windows.Forms.Tools.GroupBarItem
-    Private GroupBarItemLivelli As Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarDestra As New Syncfusion.Windows.Forms.Tools.GroupBar
+    Private GroupBarItemEdificio As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemDXFDWG As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemLayers As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemVisualizzazione As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemProprieta As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemInserisci As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemViste As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemRisultati As New Syncfusion.Windows.Forms.Tools.GroupBarItem
+    Private GroupBarItemLivelli As New Syncfusion.Windows.Forms.Tools.GroupBarItem
     Private GroupBarpanelDXF1 As System.Windows.Forms.Panel
     Private GroupBarPanelShowCase As System.Windows.Forms.Panel
     Private GroupBarpanelInserisci As System.Windows.Forms.Panel
