@@ -90,6 +90,40 @@ Public Class ImpiantiCalcoloTests
         Assert.Equal(1.32F, rad.n)
     End Sub
 
+    ' The archive tab's tile Radiatori (its click makes the radiator archive and calls its Nuovo): the archive's new-radiator
+    ' editor opens, and the model typed there and registered is among the archive's radiators.
+    <Fact>
+    Public Sub TesseraRadiatori_ModelloNuovoNellArchivio()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim aperto = False
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               Dim a = Application.OpenForms.OfType(Of TERMOLOG.Impianti.frmArchivioRadiatori)().FirstOrDefault()
+                               If a Is Nothing Then Return
+                               t.Stop()
+                               aperto = True
+                               a.Controls.Find("txtMarca", True)(0).Text = "Esempio"
+                               a.Controls.Find("cmbMod", True)(0).Text = "Tubolare 900"
+                               a.Controls.Find("txtQn", True)(0).Text = "95"
+                               a.Controls.Find("txtEsponenteN", True)(0).Text = "1,3"
+                               CType(a.Controls.Find("btnRegistra", True)(0), Button).PerformClick()
+                               If a.Visible Then a.Close()
+                           End Sub
+        t.Start()
+        Using f As New frmMainImpianti
+            GetType(frmMainImpianti).GetMethod("MetroTileItemRadiatori_Click", flags).Invoke(f, {Nothing, EventArgs.Empty})
+        End Using
+        t.Dispose()
+        Assert.True(aperto, "the new-radiator editor did not open")
+        Dim archivio As New clCollezioneRadiatori
+        archivio.readFromDB(Nothing, "Tubolare 900")
+        Assert.Equal(95.0F, archivio.Single().Qn)
+    End Sub
+
     Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x
