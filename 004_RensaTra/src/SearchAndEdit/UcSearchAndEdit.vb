@@ -297,7 +297,9 @@ Public Class UcSearchAndEdit
     End Sub
 
     Private Sub RichiestaAbilitazioneBottoni(ByVal bottone As BottoniToolbar, ByVal enable As Boolean) Handles _search.RichiestaAbilitazioneBottoni, _edit.RichiestaAbilitazioneBottoni
-        AbilitaBottone(Me.GetBottoneFromEnum(bottone), enable)
+        ' The names only other search controls ask for have no button here (Nothing): they are ignored.
+        Dim btn As ButtonItem = Me.GetBottoneFromEnum(bottone)
+        If btn IsNot Nothing Then AbilitaBottone(btn, enable)
     End Sub
 
     Private Sub RichiestaCheckBottoni(ByVal bottone As BottoniToolbar, ByVal check As Boolean) Handles _edit.RichiestaCheckBottoni
