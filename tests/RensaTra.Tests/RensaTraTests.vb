@@ -226,4 +226,23 @@ Public Class RensaTraTests
         End Using
     End Sub
 
+    ' La ricerca delle anagrafiche chiede di abilitare bottoni che la barra non ha (Cloud): la lista si riempie lo stesso.
+    Private Class RicercaConCloud
+        Inherits Ricerca
+        Protected Overrides Sub RicercaNodi(ByRef nodi As DevComponents.AdvTree.NodeCollection, Optional campo As String = "", Optional preferiti As Boolean = False, Optional ordine As Integer = -1)
+            RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.Cloud, True)
+            MyBase.RicercaNodi(nodi, campo, preferiti, ordine)
+        End Sub
+    End Class
+
+    <Fact> Sub SearchAndEdit_bottone_senza_barra_non_ferma_la_ricerca()
+        Dim r As New RicercaConCloud()
+        Using f As New FormSearchAndEdit("Archivio Anagrafiche", r, New Modifica())
+            f.Show()
+            r.Reload()
+            Assert.Equal(1, r.Radici)
+            f.Close()
+        End Using
+    End Sub
+
 End Class
