@@ -15,7 +15,7 @@ Partial Public Class frmDefaultGrafico
     ''' </summary>
     Private Property pSec As Boolean
     ''' <summary>
-    ''' pLista starts as Nothing and must be given a list before anything is added to it.
+    ''' pLista is made with the form: its constructor adds the objects to it.
     ''' </summary>
     Private Property pLista As List(Of Object)
 End Class

@@ -175,10 +175,10 @@ Partial Public Class frmDefaultGrafico
     ''' </summary>
     Public Property pSec As Boolean
     ''' <summary>
-    ''' The list starts as Nothing, not empty. Code that enumerates it needs it assigned first. Its
+    ''' Made with the form (its constructor adds the objects, in cmbOggetto's order). Its
     ''' elements are typed Object, so each needs a cast before use.
     ''' </summary>
-    Public Property pLista As List(Of Object)
+    Public Property pLista As New List(Of Object)
 
     ''' <summary>
     ''' This is a public field rather than a property, so callers write it directly with no change
