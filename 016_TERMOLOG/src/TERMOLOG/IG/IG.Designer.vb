@@ -334,8 +334,8 @@ Partial Public Class IG
     Public pLastSelectedIndex As Integer
     Private grid_ox As Single
     Private grid_oy As Single
-    Private grid_versore_x As WW.Math.Vector2D
-    Private grid_versore_y As WW.Math.Vector2D
+    Private grid_versore_x As WW.Math.Vector2D = WW.Math.Vector2D.XAxis
+    Private grid_versore_y As WW.Math.Vector2D = WW.Math.Vector2D.YAxis
     Private plasttoolstring As String
     Private undoRedo As Stack(Of String)
     Private undoRedoShadow As Stack(Of String)
