@@ -185,4 +185,29 @@ Public Class IGLocaleTests
             End Using
         End Using
     End Sub
+
+    ' The wall command with the grid snap on (the walls' snap preset), as a user clicks it on the drawing: two
+    ' clicks at (0,0) and (8,0) make one 8 m wall between them (each click becomes a point of the command,
+    ' snapped to the grid along the drawing's axes, not to the grid's origin).
+    <Fact>
+    Public Sub DueClicDelMuroFannoUnaParete()
+        Using ig As New TERMOLOG.IG.IG
+            ig.Size = New Size(800, 600)
+            ig.IO_Nuovo()
+            ig.initD2D()
+            ig.pEdificio.SnapGriglia = True
+            ig.pInputIDStruttura = 1
+            ig.p_Modo = TERMOLOG.IG.IG.E_MODO.E_INSERT_MURO
+            Dim suMouseUp = GetType(TERMOLOG.IG.IG).GetMethod("D2DImpianto_eMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            For Each x In {0.0F, 8.0F}
+                Dim px, py As Single
+                ig.D2DImpianto.FromUserToPixel(x, 0, px, py)
+                suMouseUp.Invoke(ig, {ig.D2DImpianto, New Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs(MouseButtons.Left, 1, CInt(px) + 1, CInt(py), 0)})
+            Next
+            Dim muro = ig.pEdificio.Livelli(0).Strutture.Cast(Of Struttura).Single(Function(s) s.IsParete())
+            Assert.Equal(2, muro.Grafica.Punti.Count)
+            Assert.Equal(0.0, muro.Grafica.Punti(0).X, 2)
+            Assert.Equal(8.0, muro.Grafica.Punti(1).X, 2)
+        End Using
+    End Sub
 End Class

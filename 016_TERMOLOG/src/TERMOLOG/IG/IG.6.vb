@@ -156,7 +156,7 @@ Partial Public Class IG
     Public Property pEsciPerValori As Boolean
     Private Property pProgettoAperto As Boolean
     Public Property Modificato As Boolean
-    Private Property pListaCLIC3D As List(Of Punto3D)
+    Private Property pListaCLIC3D As New List(Of Punto3D)
 
     Private Property pPuntiOggetti As List(Of PointF)
     Private Property pLineeOggetti As List(Of PointF)

@@ -301,9 +301,9 @@ Partial Public Class IG
     Private p_ymid2 As Single
     Private p_xmm As Single
     Private p_ymm As Single
-    Public pListaPASSI As List(Of Single)
-    Public pListaCLIC As List(Of System.Drawing.PointF)
-    Public pListaCLIC2 As List(Of System.Drawing.PointF)
+    Public pListaPASSI As New List(Of Single)
+    Public pListaCLIC As New List(Of System.Drawing.PointF)
+    Public pListaCLIC2 As New List(Of System.Drawing.PointF)
     Public Silenzia As Boolean
     Public StrutturaCorrente As TERMOLOG.Archivi.ElementiGrafici.Struttura
     Public OggettoImpiantoCorrente As TERMOLOG.Archivi.clClasseBase
