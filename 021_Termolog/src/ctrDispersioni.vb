@@ -151,7 +151,7 @@ Partial Public Class ctrDispersioni
 
     Dim ultimaRiga As Integer
 
-    Public WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Public WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
     Dim pNodiGen As System.Windows.Forms.TreeNode
     Dim pCercaTesto As String
     Dim pMostraSoloPreferite As Boolean
