@@ -206,8 +206,9 @@ Public Class IGLocaleTests
             Next
             Dim muro = ig.pEdificio.Livelli(0).Strutture.Cast(Of Struttura).Single(Function(s) s.IsParete())
             Assert.Equal(2, muro.Grafica.Punti.Count)
-            Assert.Equal(0.0, muro.Grafica.Punti(0).X, 2)
-            Assert.Equal(8.0, muro.Grafica.Punti(1).X, 2)
+            ' where clicked, within a pixel of the drawing's scale
+            Assert.InRange(muro.Grafica.Punti(0).X, -0.1, 0.1)
+            Assert.InRange(muro.Grafica.Punti(1).X, 7.9, 8.1)
         End Using
     End Sub
 End Class
