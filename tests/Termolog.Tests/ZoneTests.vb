@@ -74,6 +74,7 @@ Public Class ZoneTests
     ' The lift panel of the transport service: a new lift is put on the building's only unit, and the hoist and
     ' counterweight boxes are stored as the lift's kinds (checked: with hoist / with counterweight).
     <Fact> Sub Ascensore_nuovo_registrato_sull_unica_unita()
+        ClGlobal.prog = New clProgetto
         ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio
         ClGlobal.edificio.UnitàImmobiliari = New clCollezioneUnitàImmobiliari
         ClGlobal.edificio.UnitàImmobiliari.Add(New UnitàImmobiliare("Piano terra") With {.GUID = "u1"})
