@@ -119,7 +119,7 @@ Imports System.Xml.Serialization
     Provienedaaltrocircuito = 58
     Punto = 59
     RADIANTE = 60
-    Radiator = 61
+    Radiator = RADIATORE
     RADIATORE_TERMOVALVOLA = 62
     serbatoio = 63
     SONDA_TERMICA = 64
