@@ -124,6 +124,24 @@ Public Class ImpiantiCalcoloTests
         Assert.Equal(95.0F, archivio.Single().Qn)
     End Sub
 
+    ' A drawn radiator double-clicked in the side bar's tree: the properties section shows the radiator's panel
+    ' (ctrRadiatore, with its archive model list), the one the user picks the model in.
+    <Fact>
+    Public Sub Radiatore_ProprietaNelPannello()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            Dim rad As New clRadiatore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.RADIATORE}
+            rad.istanzaDisegno.Livello = ig.pEdificio.Livelli(0).Nome
+            ig.pImpianto.collOggetti.Add(rad)
+            GetType(TERMOLOG.IG.IG).GetMethod("Impianti_MostraProprietà", flags).Invoke(ig, {rad})
+            Dim pannello = FindAll(ig).OfType(Of TERMOLOG.IG.ctrRadiatore)().SingleOrDefault()
+            Assert.NotNull(pannello)
+            Assert.Same(rad, pannello.Oggetto)
+        End Using
+    End Sub
+
     Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x
