@@ -2,6 +2,7 @@
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class GroupBar
         Inherits System.Windows.Forms.Panel
+        Implements System.ComponentModel.ISupportInitialize
 
         Private _selected As Integer = -1
 
@@ -22,6 +23,13 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property ThemeName As String
         Public Property VisualStyle As VisualStyle
         Public Property BorderColor As System.Drawing.Color
+
+        ' the designers bracket their setup with BeginInit/EndInit (026's ctrDisegno casts it): nothing to defer here
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
 
         Public Sub New()
             AddHandler GroupBarItems.CollectionChanged, Sub(s, e)
