@@ -29,8 +29,9 @@ Public Class ctrElencoMateriali
         DESCRIZIONE_DESC
         MODIFICA_ASC
         MODIFICA_DESC
-        ' named by the thermal-bridge program (its drawing)
-        Percentuale = 6
+        ' named by the thermal-bridge program (its drawing): the list has no such column, so it orders by name as the
+        ' other windows' lists do (a number of its own left the ORDER BY unfinished and the list read no row)
+        Percentuale = DESCRIZIONE_ASC
     End Enum
 
     Public Property Filtro As E_COSA_MOSTRO = E_COSA_MOSTRO.SOLO_MATERIALI
