@@ -177,9 +177,9 @@ Partial Public Class frmMain
         If ctrDisegno1 IsNot Nothing Then Exit Sub
 
         ctrDisegno1 = New ctrDisegno
+        Me.Controls.Add(ctrDisegno1)
         ctrDisegno1.CreateControl()
         ctrDisegno1.NomeDB = pNomeDB
-        Me.Controls.Add(ctrDisegno1)
         ctrDisegno1.BringToFront()
         ctrDisegno1.Dock = DockStyle.Fill
 
