@@ -748,7 +748,6 @@ Partial Class frm_FinestraNew
         '
         'PanelBottom
         '
-        Me.PanelBottom.AutoSize = True
         Me.PanelBottom.Controls.Add(Me.tblBottoni)
         Me.PanelBottom.Controls.Add(Me.Cancel_Button)
         Me.PanelBottom.Dock = System.Windows.Forms.DockStyle.Bottom
