@@ -75,6 +75,12 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
+        ' An auto-sized panel is as high as its title bar and, expanded, the controls under it.
+        Public Overrides Function GetPreferredSize(proposedSize As System.Drawing.Size) As System.Drawing.Size
+            Dim s As System.Drawing.Size = MyBase.GetPreferredSize(proposedSize)
+            Return New System.Drawing.Size(s.Width, If(_expanded, s.Height + _titleHeight, _titleHeight))
+        End Function
+
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)
             Dim title As New System.Drawing.Rectangle(0, 0, Width, _titleHeight)

@@ -80,6 +80,31 @@ Public Class SolareTests
         t.Dispose()
     End Sub
 
+    ' The general data's "Impianto" section (an auto-sized expandable panel) is high enough for its title and every
+    ' box: the building type under the plant type (it was cut at the title's height: only its top pixels showed).
+    <Fact>
+    Public Sub SezioneImpiantoMostraIlTipoDiEdificio()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Using f As New frmSolareFotovoltaico("*.slry", "", cartella, cartella)
+            f.Show()
+            Application.DoEvents()
+            Dim dati = f.Controls.Find("CtrDatiProgetto1", True).Single()
+            Dim sezione = dati.Controls.Find("ExpandablePanelIntervento", True).Single()
+            Dim tipo = dati.Controls.Find("cmbTipoDiEdificio", True).Single()
+            Dim basso = sezione.PointToClient(tipo.Parent.PointToScreen(New Drawing.Point(0, tipo.Bottom))).Y
+            Assert.True(basso <= sezione.Height, basso & " > " & sezione.Height)
+            f.Close()
+        End Using
+        t.Dispose()
+    End Sub
+
     ' A photovoltaic project in a temporary folder: one group of panels on a municipality's monthly irradiation.
     Private Function Progetto(cartella As String) As TERMOLOG.Archivi.Solare.clSolarePhv
         Dim p As New TERMOLOG.Archivi.Solare.clSolarePhv(IO.Path.Combine(cartella, "datipannellofotovoltaico.xml"), "", cartella, False, False)
@@ -236,5 +261,18 @@ Public Class SolareTests
         Next
         Assert.True(s.FrazioneSolare_W(7) > s.FrazioneSolare_W(1))
         Assert.True(s.FrazioneSolare_W_TOTALE > 0)
+    End Sub
+
+    ' A new project's choices (its own: monthly solar fractions, preheating only, forced circulation, insulation present)
+    ' are shown by the window's combos and read back into the calculation (the five combos had no item: every index
+    ' was -1, so the configuration reached it as -1 and the insulation as absent).
+    <Fact>
+    Public Sub SceltePredefiniteEntranoNelCalcolo()
+        Dim s = CalcoloTermicoConFabbisognoInserito(1800)
+        Assert.False(s.boolFrazioneAnnua_ACS)
+        Assert.False(s.boolFrazioneAnnua_RISC)
+        Assert.Equal(0, CInt(s.Acc_cmbConfigurazioneImpianto))
+        Assert.False(s.Aus_RadioNaturale)
+        Assert.True(s.Aus_RadioPresente)
     End Sub
 End Class
