@@ -539,12 +539,17 @@ Partial Class frmSolareTermico_11328_11300
         Me.cmbACS.Items.AddRange(New Object() {"Fabbisogno imposto", "Fabbisogno calcolato"})
         Me.cmbACS_Riscaldamento.Name = "cmbACS_Riscaldamento"
         Me.cmbCircolazione.Name = "cmbCircolazione"
+        Me.cmbCircolazione.Items.AddRange(New Object() {"Naturale", "Forzata"})
         Me.cmbCollettore.Name = "cmbCollettore"
         Me.cmbConfigurazioneImpianto.Name = "cmbConfigurazioneImpianto"
+        Me.cmbConfigurazioneImpianto.Items.AddRange(New Object() {"Solo preriscaldamento", "Con accumulo di back-up"})
         Me.cmbFrazACS.Name = "cmbFrazACS"
+        Me.cmbFrazACS.Items.AddRange(New Object() {"Frazione annua", "Frazioni mensili"})
         Me.cmbIsolamento.Name = "cmbIsolamento"
+        Me.cmbIsolamento.Items.AddRange(New Object() {"Presente", "Assente"})
         Me.cmbNumFile.Name = "cmbNumFile"
         Me.cmbRISC.Name = "cmbRISC"
+        Me.cmbRISC.Items.AddRange(New Object() {"Frazione annua", "Frazioni mensili"})
         Me.cmbTipoDiSistema.Name = "cmbTipoDiSistema"
         Me.cmbTipoDiSistema.Items.AddRange(New Object() {"Con accumulo", "Senza accumulo"})
         Me.cmbUbicazioneAccumulo.Name = "cmbUbicazioneAccumulo"
@@ -794,12 +799,12 @@ Partial Class frmSolareTermico_11328_11300
         Me.TabPageACS.Controls.Add(Me.CtrDatiAnnualiFrazACS1)
         Me.CtrDatiAnnualiFrazACS1.SetBounds(8, 416, 500, 310)
         Me.TabPageRISC.Controls.Add(Me.Label34)
-        Me.Label34.Text = "Fabbisogno di riscaldamento"
-        Me.Label34.SetBounds(8, 11, 200, 20)
+        Me.Label34.Text = "Frazione solare"
+        Me.Label34.SetBounds(8, 329, 200, 20)
         Me.TabPageRISC.Controls.Add(Me.cmbRISC)
-        Me.cmbRISC.SetBounds(214, 8, 300, 24)
+        Me.cmbRISC.SetBounds(214, 326, 300, 24)
         Me.TabPageRISC.Controls.Add(Me.CtrDatiAnnualiRISC1)
-        Me.CtrDatiAnnualiRISC1.SetBounds(8, 38, 500, 310)
+        Me.CtrDatiAnnualiRISC1.SetBounds(8, 8, 500, 310)
         Me.TabPageRISC.Controls.Add(Me.Label35)
         Me.Label35.Text = "Frazione dell'anno"
         Me.Label35.SetBounds(8, 359, 200, 20)
