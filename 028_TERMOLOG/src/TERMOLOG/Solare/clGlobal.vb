@@ -100,6 +100,13 @@ Friend Class clGlobal
         Dim splashThread As New Thread(New ThreadStart(AddressOf showSplash))
 
         splashThread.Start()
+        ' The main form is made once the splash has shown and painted itself: under Mono the text of fonts made by the
+        ' two threads at once came out blank or garbled (its Pango text is not thread-safe).
+        For attesa As Integer = 1 To 100
+            If Application.OpenForms.OfType(Of frmSplash)().Any(Function(f) f.Visible) Then Exit For
+            Thread.Sleep(50)
+        Next
+        Thread.Sleep(500)
 
         ' This local hides the Shared field of the same name. Only the local is passed to the
         ' forms.
