@@ -70,6 +70,8 @@ Namespace DevComponents.DotNetBar
             Dim b As New System.Windows.Forms.Button With {.Text = Caption(item), .Visible = item.Visible, .Margin = New System.Windows.Forms.Padding(ItemSpacing)}
             Dim bi = TryCast(item, ButtonItem)
             If bi IsNot Nothing AndAlso bi.Image IsNot Nothing Then b.Image = bi.Image : b.Size = bi.Image.Size + New System.Drawing.Size(8, 8)
+            ' an item with a text shows it beside its image
+            If bi IsNot Nothing AndAlso bi.Image IsNot Nothing AndAlso Not String.IsNullOrEmpty(b.Text) Then b.AutoSize = True : b.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
             If TypeOf item Is Metro.MetroTileItem Then b.AutoSize = True
             AddHandler b.Click, Sub() item.RaiseClick()
             Return b

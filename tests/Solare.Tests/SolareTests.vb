@@ -105,6 +105,38 @@ Public Class SolareTests
         t.Dispose()
     End Sub
 
+    ' The recent files' commands under the application button (an item panel of buttons with an image and a text) show
+    ' their texts (each button was sized to its image alone: only a letter or two showed).
+    <Fact>
+    Public Sub ComandiDeiFileRecentiMostranoIlTesto()
+        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                   d.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Using f As New frmSolareFotovoltaico("*.slry", "", cartella, cartella)
+            f.Show()
+            Application.DoEvents()
+            ' the application button, as the user clicks it on the ribbon's strip, opens the file commands
+            Dim ribbon = f.Controls.Find("RibbonControl1", True).Single()
+            Dim tasti = ribbon.Controls.OfType(Of FlowLayoutPanel)().First().Controls.OfType(Of Button)()
+            tasti.First(Function(b) b.Tag Is GetType(frmSolareFotovoltaico).GetField("_ApplicationButton1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)).PerformClick()
+            Application.DoEvents()
+            Dim pannello = f.Controls.Find("ItemPanel3", True).Single()
+            Dim bottoni = pannello.Controls.OfType(Of Button)().ToList()
+            Assert.NotEmpty(bottoni)
+            For Each b In bottoni
+                Assert.False(String.IsNullOrEmpty(b.Text), String.Join("|", bottoni.Select(Function(x) x.Text)))
+                Assert.True(b.Width >= TextRenderer.MeasureText(b.Text, b.Font).Width, b.Text & " " & b.Width)
+            Next
+            f.Close()
+        End Using
+        t.Dispose()
+    End Sub
+
     ' A photovoltaic project in a temporary folder: one group of panels on a municipality's monthly irradiation.
     Private Function Progetto(cartella As String) As TERMOLOG.Archivi.Solare.clSolarePhv
         Dim p As New TERMOLOG.Archivi.Solare.clSolarePhv(IO.Path.Combine(cartella, "datipannellofotovoltaico.xml"), "", cartella, False, False)
