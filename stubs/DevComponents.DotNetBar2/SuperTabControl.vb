@@ -18,6 +18,8 @@ Namespace DevComponents.DotNetBar
             strip.Controls.Clear()
             For Each i As BaseItem In Tabs
                 Dim item As BaseItem = i
+                ' a label item among the tabs (a group's title or a separator) is a label with its own text
+                If TypeOf i Is LabelItem Then strip.Controls.Add(New System.Windows.Forms.Label With {.Text = i.Text, .AutoSize = True, .Visible = i.Visible, .Tag = i}) : Continue For
                 ' a tab's text may carry DotNetBar's markup (<b>, <br/>, <font ...>): shown as its plain words
                 Dim testo = System.Text.RegularExpressions.Regex.Replace(If(i.Didascalia(), "").Replace("<br/>", " "), "<[^>]+>", "")
                 Dim b As New System.Windows.Forms.Button With {.Text = testo, .AutoSize = True, .Visible = i.Visible, .Tag = i}
