@@ -903,7 +903,8 @@ Partial Class frmSolareTermico_11328_11300
         Me.RibbonControl1.Dock = System.Windows.Forms.DockStyle.Top
         Me.RibbonControl1.Height = 150
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.lblStatus, Me.ProgressBar, Me.ToolStripSeparator7, Me.ToolStripStatusLabel1, Me.linkFAQ, Me.linkFolderProgetti, Me.linkFolderProgramma, Me.linkFolderTutorials})
-        Me.ClientSize = New System.Drawing.Size(1200, 800)
+        Me.ClientSize = New System.Drawing.Size(1488, 900)
+        Me.RibbonPanel5.AutoScroll = True
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.PanelDatiGenerali, Me.PanelRisultati, Me.PanelPannello, Me.PanelFabbisogni, Me.PanelCartaSolare2})
         Me.Controls.Add(Me.RibbonControl1)
         Me.Controls.Add(Me.StatusStrip1)
