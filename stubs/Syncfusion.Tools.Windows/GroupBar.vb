@@ -36,6 +36,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                                                             If e.NewItems IsNot Nothing Then
                                                                 For Each it As GroupBarItem In e.NewItems
                                                                     AddHandler it.ClientChanged, Sub(x, a) If _selected >= 0 AndAlso _selected < GroupBarItems.Count AndAlso GroupBarItems(_selected) Is x Then Disponi()
+                                                                    AddHandler it.HeaderChanged, Sub(x, a) Disponi()
                                                                 Next
                                                             End If
                                                             Disponi()
@@ -55,7 +56,8 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Property
 
         ' The selected item's client fills the middle; headers up to it dock at the top, the others at the bottom
-        ' (WinForms docks the controls added last first, so the fill goes in first).
+        ' (WinForms docks the controls added last first, so the fill goes in first). A header is at least as tall as its
+        ' text needs (a button too low for its font shows no text).
         Private Sub Disponi()
             SuspendLayout()
             Controls.Clear()
@@ -68,7 +70,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                 If i < 0 OrElse i >= GroupBarItems.Count Then Continue For
                 Dim it = GroupBarItems(i), n = i
                 If Not it.Visible Then Continue For
-                Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = GroupBarItemHeight, .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
+                Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = Math.Max(GroupBarItemHeight, If(it.Font, Font).Height + 12), .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
                 If it.Font IsNot Nothing Then b.Font = it.Font
                 If GroupBarItemCursor IsNot Nothing Then b.Cursor = GroupBarItemCursor
                 AddHandler b.Click, Sub() SelectedItem = n
@@ -78,6 +80,12 @@ Namespace Syncfusion.Windows.Forms.Tools
                 Controls.Add(b)
             Next
             ResumeLayout()
+        End Sub
+
+        ' A new font changes the headers' height.
+        Protected Overrides Sub OnFontChanged(e As EventArgs)
+            MyBase.OnFontChanged(e)
+            Disponi()
         End Sub
 
         ' The cursor over the item headers; the rest is kept as set (images, tooltips, touch size, splitter colour ...).

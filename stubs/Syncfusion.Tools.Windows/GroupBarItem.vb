@@ -3,7 +3,16 @@ Namespace Syncfusion.Windows.Forms.Tools
     Public Class GroupBarItem
         Inherits System.ComponentModel.Component
 
+        Private _text As String
         Public Property Text As String
+            Get
+                Return _text
+            End Get
+            Set(value As String)
+                _text = value
+                RaiseEvent HeaderChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
         Private _client As System.Windows.Forms.Control
         Public Property Client As System.Windows.Forms.Control
             Get
@@ -19,6 +28,18 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Property Font As System.Drawing.Font
         Public Property BackColor As System.Drawing.Color
         ' A hidden item gets no header in its bar.
-        Public Property Visible As Boolean = True
+        Private _visible As Boolean = True
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                RaiseEvent HeaderChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+        ' Raised as the header's text or visibility changes (the bar lays its headers out again: the designers and
+        ' the code give the texts after the items are in the bar).
+        Public Event HeaderChanged As EventHandler
     End Class
 End Namespace
