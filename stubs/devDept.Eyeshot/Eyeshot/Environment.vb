@@ -1,6 +1,6 @@
 ' Stand-in for devDept.Eyeshot.Environment: the base of the Model viewport: its selection and work-completed events, the
-' overlay drawing step and the mapping between the control's pixels and the model's XY plane (one unit per pixel, y
-' upwards from the bottom edge, as nothing is rendered to project with a camera).
+' overlay drawing step and the mapping between the control's pixels and the model's XY plane (a plain view from above:
+' one unit per pixel, y upwards from the bottom edge, until the model fits its view to what it draws).
 Imports devDept.Geometry
 
 Namespace devDept.Eyeshot
@@ -37,14 +37,27 @@ Namespace devDept.Eyeshot
             RaiseEvent WorkCompleted(Me, New WorkCompletedEventArgs(work))
         End Sub
 
+        ' The view: pixels per unit and the pixel where the plane's origin falls (Nothing: the bottom-left corner).
+        Protected Property Scala As Double = 1
+        Protected Property Origine As System.Drawing.PointF?
+
+        ' The pixel of a point of the XY plane (y of the control, downwards).
+        Protected Function VersoSchermo(x As Double, y As Double) As System.Drawing.PointF
+            Dim o = If(Origine, New System.Drawing.PointF(0, Height))
+            Return New System.Drawing.PointF(CSng(o.X + x * Scala), CSng(o.Y - y * Scala))
+        End Function
+
         Public Function ScreenToPlane(mousePos As System.Drawing.Point, plane As Plane, ByRef pt As Point3D) As Boolean
-            pt = New Point3D(mousePos.X, Height - mousePos.Y, 0)
+            Dim o = If(Origine, New System.Drawing.PointF(0, Height))
+            pt = New Point3D((mousePos.X - o.X) / Scala, (o.Y - mousePos.Y) / Scala, 0)
             Return True
         End Function
 
+        ' The screen point of a model point, y upwards from the bottom edge.
         Public Function WorldToScreen(p As Point3D) As Point3D
             If p Is Nothing Then Return New Point3D()
-            Return New Point3D(p.X, p.Y, 0)
+            Dim s = VersoSchermo(p.X, p.Y)
+            Return New Point3D(s.X, Height - s.Y, 0)
         End Function
 
         Public Function WorldToScreen(x As Double, y As Double, z As Double) As Point3D

@@ -1,5 +1,6 @@
 ' Stand-in for devDept.Eyeshot.Model: the 3D viewport control. A plain UserControl that keeps the entities, layers and
-' viewports the program gives it and draws nothing of them (no 3D rendering).
+' viewports the program gives it and draws them seen from above, on the XY plane (no 3D rendering: meshes are filled
+' outlines, lines and texts drawn flat; the zoom to fit scales the view to the entities).
 Imports System.ComponentModel
 Imports devDept.Eyeshot.Entities
 
@@ -25,10 +26,91 @@ Namespace devDept.Eyeshot
             End Get
         End Property
 
-        ' Fits the view to the entities: only the bounding box is brought up to date here.
+        ' Fits the view to the visible entities, leaving a margin in pixels all round.
         Public Sub ZoomFit()
+            ZoomFit(0)
+        End Sub
+
+        Public Sub ZoomFit(margin As Integer)
             Entities.UpdateBoundingBox()
+            Dim visti = Entities.Where(Function(e) e.Visible AndAlso e.BoxMin IsNot Nothing).ToList()
+            If visti.Count > 0 AndAlso Width > 2 * margin AndAlso Height > 2 * margin Then
+                Dim x0 = visti.Min(Function(e) e.BoxMin.X), x1 = visti.Max(Function(e) e.BoxMax.X)
+                Dim y0 = visti.Min(Function(e) e.BoxMin.Y), y1 = visti.Max(Function(e) e.BoxMax.Y)
+                Dim w = Math.Max(x1 - x0, 0.000001), h = Math.Max(y1 - y0, 0.000001)
+                Scala = Math.Min((Width - 2 * margin) / w, (Height - 2 * margin) / h)
+                Origine = New PointF(CSng(Width / 2 - (x0 + x1) / 2 * Scala), CSng(Height / 2 + (y0 + y1) / 2 * Scala))
+            End If
             Invalidate()
+        End Sub
+
+        ' The colour an entity is drawn in: its own, its layer's, or the selection's.
+        Private Function ColoreDi(e As Entity) As Color
+            If e.Selected Then Return SelectionColor
+            If e.ColorMethod = colorMethodType.byLayer AndAlso Layers(e.LayerName) IsNot Nothing Then Return Layers(e.LayerName).Color
+            Return e.Color
+        End Function
+
+        ' Draws the visible entities of the visible layers in their order, then the labels.
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim g = e.Graphics
+            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+            For Each ent As Entity In Entities.ToList()
+                If Not ent.Visible OrElse (Layers(ent.LayerName) IsNot Nothing AndAlso Not Layers(ent.LayerName).Visible) Then Continue For
+                Dim c = ColoreDi(ent)
+                If c.A = 0 Then Continue For
+                Using pen As New Pen(c, Math.Max(1.0F, ent.LineWeight)), pennello As New SolidBrush(c)
+                    If TypeOf ent Is Mesh Then
+                        ' the triangles seen from above make one area (a prism's caps and sides fill it once)
+                        Dim m = CType(ent, Mesh)
+                        Using area As New Drawing2D.GraphicsPath(Drawing2D.FillMode.Winding)
+                            For Each t In m.Triangles
+                                Dim pt = {m.Vertices(t.V1), m.Vertices(t.V2), m.Vertices(t.V3)}
+                                Dim a = (pt(1).X - pt(0).X) * (pt(2).Y - pt(0).Y) - (pt(2).X - pt(0).X) * (pt(1).Y - pt(0).Y)
+                                If a = 0 Then Continue For
+                                ' all turned the same way, so that a lower cap does not cancel the upper one
+                                If a < 0 Then pt = {pt(0), pt(2), pt(1)}
+                                area.AddPolygon(pt.Select(Function(p) VersoSchermo(p.X, p.Y)).ToArray())
+                            Next
+                            ' without smoothing: the triangles' shared edges would show as seams
+                            g.SmoothingMode = Drawing2D.SmoothingMode.None
+                            g.FillPath(pennello, area)
+                            g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+                        End Using
+                    ElseIf TypeOf ent Is Region Then
+                        For Each contorno In CType(ent, Region).ContourList
+                            If contorno.Vertices.Length > 2 Then g.FillPolygon(pennello, contorno.Vertices.Select(Function(p) VersoSchermo(p.X, p.Y)).ToArray())
+                        Next
+                    ElseIf TypeOf ent Is Line Then
+                        Dim l = CType(ent, Line)
+                        g.DrawLine(pen, VersoSchermo(l.StartPoint.X, l.StartPoint.Y), VersoSchermo(l.EndPoint.X, l.EndPoint.Y))
+                    ElseIf TypeOf ent Is LinearPath Then
+                        Dim lp = CType(ent, LinearPath)
+                        If lp.Vertices.Length > 1 Then g.DrawLines(pen, lp.Vertices.Select(Function(p) VersoSchermo(p.X, p.Y)).ToArray())
+                    ElseIf TypeOf ent Is Circle Then
+                        Dim ci = CType(ent, Circle), o = VersoSchermo(ci.Center.X, ci.Center.Y), r = CSng(ci.Radius * Scala)
+                        g.DrawEllipse(pen, o.X - r, o.Y - r, 2 * r, 2 * r)
+                    ElseIf TypeOf ent Is Point Then
+                        Dim o = VersoSchermo(CType(ent, Point).Position.X, CType(ent, Point).Position.Y), r = Math.Max(2.0F, ent.LineWeight / 2)
+                        g.FillEllipse(pennello, o.X - r, o.Y - r, 2 * r, 2 * r)
+                    ElseIf TypeOf ent Is Text Then
+                        Dim t = CType(ent, Text), o = VersoSchermo(t.InsertionPoint.X, t.InsertionPoint.Y)
+                        Using f As New Font(Font.FontFamily, CSng(Math.Max(6, Math.Min(200, t.Height * Scala))), GraphicsUnit.Pixel)
+                            g.DrawString(t.TextString, f, pennello, o.X, o.Y - f.Height)
+                        End Using
+                    End If
+                End Using
+            Next
+            For Each lb In ActiveViewport.Labels.OfType(Of Labels.LeaderAndText)()
+                If Not lb.Visible OrElse lb.AnchorPoint Is Nothing Then Continue For
+                Dim o = VersoSchermo(lb.AnchorPoint.X, lb.AnchorPoint.Y)
+                Dim fine As New PointF(o.X + CSng(If(lb.Offset Is Nothing, 0, lb.Offset.X)), o.Y - CSng(If(lb.Offset Is Nothing, 0, lb.Offset.Y)))
+                Using pen As New Pen(lb.Color), pennello As New SolidBrush(lb.Color)
+                    g.DrawLine(pen, o, fine)
+                    g.DrawString(lb.Text, If(lb.Font, Font), pennello, fine)
+                End Using
+            Next
         End Sub
 
         Public Sub SetView(view As viewType)
