@@ -142,4 +142,56 @@ Public Class FormsTests
             Assert.Contains("M1" & vbTab & "Laterizio" & vbTab & (0.25).ToString("N3"), tx.Text)
         End Using
     End Sub
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Return o.GetType().GetProperty(nome, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o)
+    End Function
+
+    ' drawing: the right-hand group bar keeps the width its layout gives when the drawing fills the main window, and
+    ' its groups show the captions the drawing gives them
+    <Fact>
+    Public Sub DrawingGroupBarHasItsWidth()
+        Using f As New Form With {.Size = New Size(1300, 800)}, c As New ctrDisegno With {.Dock = DockStyle.Fill}
+            f.Controls.Add(c) : f.Show() : Application.DoEvents()
+            Dim barra = CType(Campo(c, "GroupBarRight"), Control)
+            Assert.InRange(barra.Width, 300, 400)
+            Dim materiali = CType(Campo(c, "GroupBarItem1"), Syncfusion.Windows.Forms.Tools.GroupBarItem).Text
+            Assert.False(String.IsNullOrEmpty(materiali))
+            Assert.Contains(materiali, barra.Controls.Cast(Of Control)().Select(Function(x) x.Text))
+        End Using
+    End Sub
+
+    ' drawing: a bridge's polygon is drawn when the drawing is loaded (as the drawing tab does after the wizard)
+    <Fact>
+    Public Sub DrawingShowsTheBridge()
+        Dim ponte As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
+        ponte.Poligoni.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono With {.Codice = "M1"})
+        For Each p In {New PointF(0, 0), New PointF(30, 0), New PointF(30, 20), New PointF(0, 20)}
+            ponte.Poligoni(0).Punti.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(p.X, p.Y))
+        Next
+        ponte.Poligoni(0).Materiale.Lambda = 0.8
+        TERMOLOG.Archivi.Globale.ilPonte = ponte
+        Using f As New Form With {.Size = New Size(1300, 800)}, c As New ctrDisegno With {.Dock = DockStyle.Fill}
+            f.Controls.Add(c) : f.Show() : Application.DoEvents()
+            c.Stato = ctrDisegno.E_STATO.Rigenera
+            c.New_Load()
+            Application.DoEvents()
+            Dim vista = CType(Campo(c, "ViewportLayout1"), Control)
+            Using bmp As New Bitmap(vista.Width, vista.Height)
+                vista.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                ' the polygon fills the middle of the fitted view, the corner stays blank
+                Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(3, 3).ToArgb())
+                Dim centro = bmp.GetPixel(bmp.Width \ 2, bmp.Height \ 2)
+                Assert.NotEqual(Color.White.ToArgb(), centro.ToArgb())
+            End Using
+        End Using
+    End Sub
+
+    ' navigation panel: the category filters are captioned with the categories frmMain filters the bridges by
+    <Fact>
+    Public Sub NavigationFiltersCaptioned()
+        Using f As New frmMain()
+            Assert.Equal("Angoli", CType(Campo(f, "ButtonX3"), Control).Text)
+            Assert.Equal("Pavimenti su terreno", CType(Campo(f, "ButtonX10"), Control).Text)
+        End Using
+    End Sub
 End Class
