@@ -1,4 +1,5 @@
-' Stand-in for DevComponents.DotNetBar.RibbonBar: a bar that shows its items (buttons, labels, hosted controls) in a row.
+' Stand-in for DevComponents.DotNetBar.RibbonBar: a bar that shows its items (buttons, labels, hosted controls) in a row;
+' docked beside other bars in a ribbon's panel, in columns as tall as the panel (as a ribbon stacks its small buttons).
 Namespace DevComponents.DotNetBar
     Partial Public Class RibbonBar
         Inherits System.Windows.Forms.FlowLayoutPanel
@@ -21,6 +22,14 @@ Namespace DevComponents.DotNetBar
         Public Sub New()
             WrapContents = False
             AddHandler Items.Changed, Sub() ShowItems()
+        End Sub
+
+        ' Bars side by side (docked left or right) fill the panel's height column by column, so that they all fit its width.
+        Protected Overrides Sub OnDockChanged(e As EventArgs)
+            MyBase.OnDockChanged(e)
+            Dim affiancata = Dock = System.Windows.Forms.DockStyle.Left OrElse Dock = System.Windows.Forms.DockStyle.Right
+            FlowDirection = If(affiancata, System.Windows.Forms.FlowDirection.TopDown, System.Windows.Forms.FlowDirection.LeftToRight)
+            WrapContents = affiancata
         End Sub
 
         ' Builds one control per item: a button for a ButtonItem, a label for a LabelItem, the hosted control of a ControlContainerItem.
