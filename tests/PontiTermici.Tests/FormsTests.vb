@@ -194,4 +194,12 @@ Public Class FormsTests
             Assert.Equal("Pavimenti su terreno", CType(Campo(f, "ButtonX10"), Control).Text)
         End Using
     End Sub
+    ' boundary conditions: the dialog the ribbon's Condizioni opens is made with its calculation kinds and humidity classes
+    <Fact>
+    Public Sub BoundaryConditionsDialogOpens()
+        Using f As New frmCC()
+            Assert.Equal(4, CType(Campo(f, "cmbTipoCalcolo"), ComboBox).Items.Count)
+            Assert.Equal(5, CType(Campo(f, "cmbTipoInterpolazione"), ComboBox).Items.Count)
+        End Using
+    End Sub
 End Class
