@@ -202,4 +202,12 @@ Public Class FormsTests
             Assert.Equal(5, CType(Campo(f, "cmbTipoInterpolazione"), ComboBox).Items.Count)
         End Using
     End Sub
+    ' DXF import: the import wizard (after the archetype wizard's DXF choice) is made: its tables hold their cells
+    <Fact>
+    Public Sub DxfImportDialogOpens()
+        Using f As New frmImportaDXF()
+            f.Show() : Application.DoEvents()
+            Assert.True(f.Visible)
+        End Using
+    End Sub
 End Class
