@@ -194,12 +194,15 @@ Public Class FormsTests
             Assert.Equal("Pavimenti su terreno", CType(Campo(f, "ButtonX10"), Control).Text)
         End Using
     End Sub
-    ' boundary conditions: the dialog the ribbon's Condizioni opens is made with its calculation kinds and humidity classes
+    ' boundary conditions: the dialog the ribbon's Condizioni opens is made with its calculation kinds, humidity classes and weight directions
     <Fact>
     Public Sub BoundaryConditionsDialogOpens()
         Using f As New frmCC()
             Assert.Equal(4, CType(Campo(f, "cmbTipoCalcolo"), ComboBox).Items.Count)
             Assert.Equal(5, CType(Campo(f, "cmbTipoInterpolazione"), ComboBox).Items.Count)
+            ' the weight directions the designer adds as items: captioned, so that one can be told from the other
+            Dim peso = CType(Campo(f, "cmbPeso"), ComboBox)
+            Assert.All(peso.Items.Cast(Of DevComponents.Editors.ComboItem)(), Sub(i) Assert.False(String.IsNullOrEmpty(i.Text)))
         End Using
     End Sub
     ' DXF import: the import wizard (after the archetype wizard's DXF choice) is made: its tables hold their cells
