@@ -51,7 +51,7 @@ Namespace DevComponents.DotNetBar
             RaiseEvent PopupShowing(Me, EventArgs.Empty)
             ' raised before the entries are made: its handlers give the sub-items their texts
             RaiseEvent ExpandChange(Me, EventArgs.Empty)
-            Dim dd As New System.Windows.Forms.ToolStripDropDown()
+            Dim dd As New System.Windows.Forms.ToolStripDropDownMenu()
             For Each item As BaseItem In SubItems
                 Dim it As BaseItem = item
                 Dim host = TryCast(it, ControlContainerItem)
