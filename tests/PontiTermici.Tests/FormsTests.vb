@@ -213,4 +213,19 @@ Public Class FormsTests
             Assert.True(f.Visible)
         End Using
     End Sub
+    ' archetype wizard's description: the structure's layers are written with their names, thicknesses and conductivities
+    <Fact>
+    Public Sub WizardDescribesTheLayers()
+        Dim archivio = IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi()).FullName, "archiviogenerale.sdf")
+        If Not IO.File.Exists(archivio) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), archivio)
+        TERMOLOG.Archivi.Globale.opacheRetrieveFromDB(archivio, Nothing)
+        Dim parete = TERMOLOG.Archivi.Globale.leOpache(1)
+        Using w As New frmWizard With {.nomeDB = archivio}
+            Dim testo = w.DescrizioneOpaca(1)
+            Assert.Contains(parete.Nome, testo)
+            Dim strato = parete.Materiali.First(Function(m) m.Tipo <> 0)
+            Assert.Contains(strato.Nome & " spessore " & strato.Spessore.ToString("N0") & " mm", testo)
+            Assert.Contains(strato.Lambda.ToString("N3") & " W/mK", testo)
+        End Using
+    End Sub
 End Class
