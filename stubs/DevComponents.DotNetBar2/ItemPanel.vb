@@ -70,6 +70,8 @@ Namespace DevComponents.DotNetBar
             Dim b As New System.Windows.Forms.Button With {.Text = Caption(item), .Visible = item.Visible, .Margin = New System.Windows.Forms.Padding(ItemSpacing)}
             Dim bi = TryCast(item, ButtonItem)
             If bi IsNot Nothing AndAlso bi.Image IsNot Nothing Then b.Image = bi.Image : b.Size = bi.Image.Size + New System.Drawing.Size(8, 8)
+            ' a text without an image (a label item) takes the room it needs (a button too low for its font shows no text)
+            If b.Image Is Nothing AndAlso Not String.IsNullOrEmpty(b.Text) Then b.AutoSize = True
             If TypeOf item Is Metro.MetroTileItem Then b.AutoSize = True
             AddHandler b.Click, Sub() item.RaiseClick()
             Return b
@@ -87,6 +89,12 @@ Namespace DevComponents.DotNetBar
         Protected Overrides Sub OnVisibleChanged(e As EventArgs)
             MyBase.OnVisibleChanged(e)
             If Visible Then ShowItems()
+        End Sub
+
+        ' As it is put in a new place (a group bar shows its sections' panels by moving them in): shown anew too.
+        Protected Overrides Sub OnParentChanged(e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Parent IsNot Nothing Then ShowItems()
         End Sub
 
         Public Sub RecalcLayout()
