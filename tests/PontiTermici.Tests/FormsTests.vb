@@ -160,7 +160,8 @@ Public Class FormsTests
         End Using
     End Sub
 
-    ' drawing: a bridge's polygon is drawn when the drawing is loaded (as the drawing tab does after the wizard)
+    ' drawing: a bridge's polygon is drawn when the drawing is loaded (as the drawing tab does after the wizard), and a click
+    ' on it selects it
     <Fact>
     Public Sub DrawingShowsTheBridge()
         Dim ponte As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
@@ -183,6 +184,11 @@ Public Class FormsTests
                 Dim centro = bmp.GetPixel(bmp.Width \ 2, bmp.Height \ 2)
                 Assert.NotEqual(Color.White.ToArgb(), centro.ToArgb())
             End Using
+            ' a left click on it in the drawing's selection mode selects the polygon ("P|..." entity)
+            Dim clic = GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            clic.Invoke(vista, New Object() {New MouseEventArgs(MouseButtons.Left, 1, vista.Width \ 2, vista.Height \ 2, 0)})
+            Dim entita = CType(vista, devDept.Eyeshot.Model).Entities
+            Assert.Contains(entita, Function(en) en.Selected AndAlso CStr(en.EntityData).StartsWith("P|"))
         End Using
     End Sub
 

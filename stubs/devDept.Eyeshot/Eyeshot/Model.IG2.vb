@@ -1,5 +1,5 @@
 ' Stand-in for devDept.Eyeshot.Model (continued): the settings the IG's 3D view sets (kept as set), its materials,
-' blocks and saved views. Nothing is drawn: no entity is ever under the cursor.
+' blocks and saved views.
 Imports devDept.Geometry
 
 Namespace devDept.Eyeshot
@@ -35,12 +35,14 @@ Namespace devDept.Eyeshot
             If hide Then Cursor.Hide() Else Cursor.Show()
         End Sub
 
+        ' The entities under the cursor as drawn from above (the first only when asked).
         Public Function GetAllEntitiesUnderMouseCursor(location As System.Drawing.Point, firstOnly As Boolean) As Integer()
-            Return {}
+            Dim sotto = EntitaSotto(location)
+            Return If(firstOnly, sotto.Take(1), sotto).ToArray()
         End Function
 
         Public Function GetEntityUnderMouseCursor(location As System.Drawing.Point, firstOnly As Boolean) As Integer
-            Return -1
+            Return GetEntityUnderMouseCursor(location)
         End Function
 
         ''' <summary>The point on the XY plane under a screen point, with the view fitted to the entities' box.</summary>

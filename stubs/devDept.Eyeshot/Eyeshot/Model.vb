@@ -1,8 +1,10 @@
 ' Stand-in for devDept.Eyeshot.Model: the 3D viewport control. A plain UserControl that keeps the entities, layers and
 ' viewports the program gives it and draws them seen from above, on the XY plane (no 3D rendering: meshes are filled
-' outlines, lines and texts drawn flat; the zoom to fit scales the view to the entities).
+' outlines, lines and texts drawn flat; the zoom to fit scales the view to the entities); a click in a picking mode
+' selects what lies under it in that view.
 Imports System.ComponentModel
 Imports devDept.Eyeshot.Entities
+Imports devDept.Geometry
 
 Namespace devDept.Eyeshot
     Partial Public Class Model
@@ -118,9 +120,84 @@ Namespace devDept.Eyeshot
             Invalidate()
         End Sub
 
-        ' Index of the entity under the cursor: none is ever hit here, as nothing is drawn.
+        ' Index of the entity under the cursor as drawn from above (-1: none).
         Public Function GetEntityUnderMouseCursor(location As System.Drawing.Point) As Integer
-            Return -1
+            Dim sotto = EntitaSotto(location)
+            Return If(sotto.Count > 0, sotto(0), -1)
+        End Function
+
+        ' A left click in a picking mode selects the entity under it (Ctrl adds it to the selection or takes it away),
+        ' once the window's own handlers have heard the release; the deselection and the selection are told apart.
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            If e.Button <> MouseButtons.Left OrElse Not (ActionMode = actionType.SelectByPick OrElse ActionMode = actionType.SelectVisibleByPick OrElse ActionMode = actionType.SelectVisibleByPickDynamic) Then Return
+            Dim i = GetEntityUnderMouseCursor(e.Location)
+            Dim colpita = If(i >= 0, Entities(i), Nothing)
+            Dim aggiunge = (ModifierKeys And Keys.Control) = Keys.Control
+            Dim tolte As New SelectionChangedEventArgs()
+            For Each ent As Entity In Entities
+                If ent.Selected AndAlso ((Not aggiunge AndAlso ent IsNot colpita) OrElse (aggiunge AndAlso ent Is colpita)) Then
+                    ent.Selected = False
+                    tolte.RemovedItems.Add(ent)
+                End If
+            Next
+            If tolte.RemovedItems.Count > 0 Then OnSelectionChanged(tolte)
+            If colpita IsNot Nothing AndAlso Not colpita.Selected AndAlso Not tolte.RemovedItems.Contains(colpita) Then
+                colpita.Selected = True
+                Dim messe As New SelectionChangedEventArgs()
+                messe.AddedItems.Add(colpita)
+                OnSelectionChanged(messe)
+            End If
+            Invalidate()
+        End Sub
+
+        ' The selectable, shown entities under a screen point, the nearest to the eye first: filled areas (meshes and
+        ' regions lie over the plane's lines) before lines and points, the later drawn before the earlier.
+        Private Function EntitaSotto(location As System.Drawing.Point) As List(Of Integer)
+            Dim p As New PointF(location.X, location.Y)
+            Dim aree As New List(Of Integer), linee As New List(Of Integer)
+            For i As Integer = Entities.Count - 1 To 0 Step -1
+                Dim ent = Entities(i)
+                If Not ent.Visible OrElse Not ent.Selectable OrElse (Layers(ent.LayerName) IsNot Nothing AndAlso Not Layers(ent.LayerName).Visible) Then Continue For
+                If TypeOf ent Is Mesh Then
+                    Dim m = CType(ent, Mesh)
+                    If m.Triangles.Any(Function(t) DentroTriangolo(p, VersoSchermo(m.Vertices(t.V1).X, m.Vertices(t.V1).Y), VersoSchermo(m.Vertices(t.V2).X, m.Vertices(t.V2).Y), VersoSchermo(m.Vertices(t.V3).X, m.Vertices(t.V3).Y))) Then aree.Add(i)
+                ElseIf TypeOf ent Is Region Then
+                    Using area As New Drawing2D.GraphicsPath(Drawing2D.FillMode.Winding)
+                        For Each c In CType(ent, Region).ContourList
+                            If c.Vertices.Length > 2 Then area.AddPolygon(c.Vertices.Select(Function(v) VersoSchermo(v.X, v.Y)).ToArray())
+                        Next
+                        If area.IsVisible(p) Then aree.Add(i)
+                    End Using
+                Else
+                    Dim punti As Point3D() = Nothing
+                    If TypeOf ent Is Line Then punti = CType(ent, Line).Vertices
+                    If TypeOf ent Is LinearPath Then punti = CType(ent, LinearPath).Vertices
+                    If TypeOf ent Is Point Then punti = {CType(ent, Point).Position, CType(ent, Point).Position}
+                    If punti IsNot Nothing Then
+                        For k As Integer = 1 To punti.Length - 1
+                            If DistanzaSegmento(p, VersoSchermo(punti(k - 1).X, punti(k - 1).Y), VersoSchermo(punti(k).X, punti(k).Y)) <= 4 Then linee.Add(i) : Exit For
+                        Next
+                    End If
+                End If
+            Next
+            Return aree.Concat(linee).ToList()
+        End Function
+
+        ' Whether p lies in the triangle abc (on its edges too); a triangle seen edge-on holds nothing.
+        Private Shared Function DentroTriangolo(p As PointF, a As PointF, b As PointF, c As PointF) As Boolean
+            If (b.X - a.X) * (c.Y - a.Y) - (c.X - a.X) * (b.Y - a.Y) = 0 Then Return False
+            Dim d1 = (p.X - b.X) * (a.Y - b.Y) - (a.X - b.X) * (p.Y - b.Y)
+            Dim d2 = (p.X - c.X) * (b.Y - c.Y) - (b.X - c.X) * (p.Y - c.Y)
+            Dim d3 = (p.X - a.X) * (c.Y - a.Y) - (c.X - a.X) * (p.Y - a.Y)
+            Return Not ((d1 < 0 OrElse d2 < 0 OrElse d3 < 0) AndAlso (d1 > 0 OrElse d2 > 0 OrElse d3 > 0))
+        End Function
+
+        Private Shared Function DistanzaSegmento(p As PointF, a As PointF, b As PointF) As Double
+            Dim dx = b.X - a.X, dy = b.Y - a.Y, l2 = dx * dx + dy * dy
+            Dim t = If(l2 = 0, 0, Math.Max(0, Math.Min(1, ((p.X - a.X) * dx + (p.Y - a.Y) * dy) / l2)))
+            Dim qx = a.X + t * dx - p.X, qy = a.Y + t * dy - p.Y
+            Return Math.Sqrt(qx * qx + qy * qy)
         End Function
 
         ' Copies what the control shows (its plain surface) to the clipboard as an image.
