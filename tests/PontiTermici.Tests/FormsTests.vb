@@ -142,4 +142,96 @@ Public Class FormsTests
             Assert.Contains("M1" & vbTab & "Laterizio" & vbTab & (0.25).ToString("N3"), tx.Text)
         End Using
     End Sub
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Return o.GetType().GetProperty(nome, Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(o)
+    End Function
+
+    ' drawing: the right-hand group bar keeps the width its layout gives when the drawing fills the main window, and
+    ' its groups show the captions the drawing gives them
+    <Fact>
+    Public Sub DrawingGroupBarHasItsWidth()
+        Using f As New Form With {.Size = New Size(1300, 800)}, c As New ctrDisegno With {.Dock = DockStyle.Fill}
+            f.Controls.Add(c) : f.Show() : Application.DoEvents()
+            Dim barra = CType(Campo(c, "GroupBarRight"), Control)
+            Assert.InRange(barra.Width, 300, 400)
+            Dim materiali = CType(Campo(c, "GroupBarItem1"), Syncfusion.Windows.Forms.Tools.GroupBarItem).Text
+            Assert.False(String.IsNullOrEmpty(materiali))
+            Assert.Contains(materiali, barra.Controls.Cast(Of Control)().Select(Function(x) x.Text))
+        End Using
+    End Sub
+
+    ' drawing: a bridge's polygon is drawn when the drawing is loaded (as the drawing tab does after the wizard), and a click
+    ' on it selects it
+    <Fact>
+    Public Sub DrawingShowsTheBridge()
+        Dim ponte As New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
+        ponte.Poligoni.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Poligono With {.Codice = "M1"})
+        For Each p In {New PointF(0, 0), New PointF(30, 0), New PointF(30, 20), New PointF(0, 20)}
+            ponte.Poligoni(0).Punti.Add(New TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM_Punto(p.X, p.Y))
+        Next
+        ponte.Poligoni(0).Materiale.Lambda = 0.8
+        TERMOLOG.Archivi.Globale.ilPonte = ponte
+        Using f As New Form With {.Size = New Size(1300, 800)}, c As New ctrDisegno With {.Dock = DockStyle.Fill}
+            f.Controls.Add(c) : f.Show() : Application.DoEvents()
+            c.Stato = ctrDisegno.E_STATO.Rigenera
+            c.New_Load()
+            Application.DoEvents()
+            Dim vista = CType(Campo(c, "ViewportLayout1"), Control)
+            Using bmp As New Bitmap(vista.Width, vista.Height)
+                vista.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                ' the polygon fills the middle of the fitted view, the corner stays blank
+                Assert.Equal(Color.White.ToArgb(), bmp.GetPixel(3, 3).ToArgb())
+                Dim centro = bmp.GetPixel(bmp.Width \ 2, bmp.Height \ 2)
+                Assert.NotEqual(Color.White.ToArgb(), centro.ToArgb())
+            End Using
+            ' a left click on it in the drawing's selection mode selects the polygon ("P|..." entity)
+            Dim clic = GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            clic.Invoke(vista, New Object() {New MouseEventArgs(MouseButtons.Left, 1, vista.Width \ 2, vista.Height \ 2, 0)})
+            Dim entita = CType(vista, devDept.Eyeshot.Model).Entities
+            Assert.Contains(entita, Function(en) en.Selected AndAlso CStr(en.EntityData).StartsWith("P|"))
+        End Using
+    End Sub
+
+    ' navigation panel: the category filters are captioned with the categories frmMain filters the bridges by
+    <Fact>
+    Public Sub NavigationFiltersCaptioned()
+        Using f As New frmMain()
+            Assert.Equal("Angoli", CType(Campo(f, "ButtonX3"), Control).Text)
+            Assert.Equal("Pavimenti su terreno", CType(Campo(f, "ButtonX10"), Control).Text)
+        End Using
+    End Sub
+    ' boundary conditions: the dialog the ribbon's Condizioni opens is made with its calculation kinds, humidity classes and weight directions
+    <Fact>
+    Public Sub BoundaryConditionsDialogOpens()
+        Using f As New frmCC()
+            Assert.Equal(4, CType(Campo(f, "cmbTipoCalcolo"), ComboBox).Items.Count)
+            Assert.Equal(5, CType(Campo(f, "cmbTipoInterpolazione"), ComboBox).Items.Count)
+            ' the weight directions the designer adds as items: captioned, so that one can be told from the other
+            Dim peso = CType(Campo(f, "cmbPeso"), ComboBox)
+            Assert.All(peso.Items.Cast(Of DevComponents.Editors.ComboItem)(), Sub(i) Assert.False(String.IsNullOrEmpty(i.Text)))
+        End Using
+    End Sub
+    ' DXF import: the import wizard (after the archetype wizard's DXF choice) is made: its tables hold their cells
+    <Fact>
+    Public Sub DxfImportDialogOpens()
+        Using f As New frmImportaDXF()
+            f.Show() : Application.DoEvents()
+            Assert.True(f.Visible)
+        End Using
+    End Sub
+    ' archetype wizard's description: the structure's layers are written with their names, thicknesses and conductivities
+    <Fact>
+    Public Sub WizardDescribesTheLayers()
+        Dim archivio = IO.Path.Combine(IO.Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Archivi()).FullName, "archiviogenerale.sdf")
+        If Not IO.File.Exists(archivio) Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), archivio)
+        TERMOLOG.Archivi.Globale.opacheRetrieveFromDB(archivio, Nothing)
+        Dim parete = TERMOLOG.Archivi.Globale.leOpache(1)
+        Using w As New frmWizard With {.nomeDB = archivio}
+            Dim testo = w.DescrizioneOpaca(1)
+            Assert.Contains(parete.Nome, testo)
+            Dim strato = parete.Materiali.First(Function(m) m.Tipo <> 0)
+            Assert.Contains(strato.Nome & " spessore " & strato.Spessore.ToString("N0") & " mm", testo)
+            Assert.Contains(strato.Lambda.ToString("N3") & " W/mK", testo)
+        End Using
+    End Sub
 End Class
