@@ -184,4 +184,29 @@ Public Class PDCTests
             Assert.True(IO.File.Exists(IO.Path.Combine(cartella, "grafico-" & i & ".png")))
         Next
     End Sub
+
+    ' The photo documentation's add button is shown by its symbol alone; the code gives it the tooltip header AGGIUNGI,
+    ' which the button shows in the glyph's place (it drew an empty grey box).
+    <Fact>
+    Public Sub PulsanteAggiungiImmagineSiLegge()
+        Using f As New Form With {.Width = 900, .Height = 700}
+            Dim pannello As New ctrFoto_Collezione With {.Dock = DockStyle.Fill}
+            f.Controls.Add(pannello)
+            f.Show()
+            Application.DoEvents()
+            Dim b = pannello.Controls.Find("btnAggiungiImmagine", True).Single()
+            b.Width = 80
+            Using bmp As New Drawing.Bitmap(b.Width, b.Height)
+                b.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, b.Width, b.Height))
+                Dim scuri = 0
+                For x = 4 To bmp.Width - 5
+                    For y = 4 To bmp.Height - 5
+                        Dim c = bmp.GetPixel(x, y)
+                        If CInt(c.R) + c.G + c.B < 300 Then scuri += 1
+                    Next
+                Next
+                Assert.True(scuri > 10, "no caption drawn")
+            End Using
+        End Using
+    End Sub
 End Class
