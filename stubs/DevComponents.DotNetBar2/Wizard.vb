@@ -20,11 +20,30 @@ Namespace DevComponents.DotNetBar
         Public Property HeaderImage As System.Drawing.Image
         Public Property HeaderImageVisible As Boolean = True
         Public Property HeaderImageSize As System.Drawing.Size
-        Public Property HeaderHeight As Integer = 60
+        ' The header's and the footer's heights; a footer of height 0 is hidden with its buttons (windows that navigate with
+        ' buttons of their own set it so).
+        Public Property HeaderHeight As Integer
+            Get
+                Return _header.Height
+            End Get
+            Set(value As Integer)
+                _header.Height = value
+            End Set
+        End Property
         Public Property HeaderDescriptionIndent As Integer
         Public Property HeaderDescriptionFont As System.Drawing.Font
         Public Property HeaderCaptionFont As System.Drawing.Font
-        Public Property FooterHeight As Integer = 40
+        Private _footerHeight As Integer = 40
+        Public Property FooterHeight As Integer
+            Get
+                Return _footerHeight
+            End Get
+            Set(value As Integer)
+                _footerHeight = value
+                _footer.Height = value
+                _footer.Visible = value > 0
+            End Set
+        End Property
         Public Property BackButtonWidth As Integer
         Public Property NextButtonWidth As Integer
         Public Property FinishButtonWidth As Integer

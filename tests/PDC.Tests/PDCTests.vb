@@ -209,4 +209,20 @@ Public Class PDCTests
             End Using
         End Using
     End Sub
+
+    ' The structures wizard navigates with its own buttons under the pages: its load hides the wizard's footer
+    ' (FooterHeight 0), whose Back/Next/Finish/Cancel stood as a second row of empty buttons.
+    <Fact>
+    Public Sub WizardStruttureSenzaSecondaFilaDiPulsanti()
+        Using f As New Form With {.Width = 1100, .Height = 700}
+            Dim wiz As New ctrStrutture_Wizard With {.Dock = DockStyle.Fill}
+            f.Controls.Add(wiz)
+            wiz.New_Load()
+            f.Show()
+            Application.DoEvents()
+            Dim avanti = wiz.Controls.Find("Wizard1", True).Single().Controls.Cast(Of Control)().
+                SelectMany(Function(c) c.Controls.Cast(Of Control)()).First(Function(b) b.Text = "Avanti >")
+            Assert.False(avanti.Visible)
+        End Using
+    End Sub
 End Class
