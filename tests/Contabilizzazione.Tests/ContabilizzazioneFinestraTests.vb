@@ -165,4 +165,23 @@ Public Class ContabilizzazioneFinestraTests
             End Using
         End Using
     End Sub
+
+    ' The tree shows one root per tab: after the condominium's, the seasons' tab (Spese) shows the Stagioni root, where
+    ' Nuova puts a season (the root, hidden in the condominium's tab, was no longer found by its name and the tree stayed empty).
+    <Fact>
+    Public Sub AlberoStagioni_MostraLaRadiceDopoIlCondominio()
+        Using f As New frmMAIN
+            Assert.True(f.IO_Nuovo(True))
+            Globale.ilCondo = Condominio("Stagioni")
+            Dim albero = CType(f.Controls.Find("CtrAlbero1", True)(0), ctrAlbero)
+            albero.Modo = ctrAlbero.E_MODO.CONDOMINIO
+            albero.Aggiorna()
+            albero.AggiornaFast()
+            albero.Modo = ctrAlbero.E_MODO.STAGIONI
+            albero.AggiornaFast()
+            Dim tree = CType(albero.Controls.Find("AdvTree1", True)(0), DevComponents.AdvTree.AdvTree)
+            Dim radici = tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Select(Function(n) n.Name).ToArray()
+            Assert.Equal({ctrAlbero.NODO_STAGIONI}, radici)
+        End Using
+    End Sub
 End Class

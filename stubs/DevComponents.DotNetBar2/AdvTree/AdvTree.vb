@@ -98,6 +98,7 @@ Namespace DevComponents.AdvTree
 
         Public Sub ClearAndDisposeAllNodes()
             _nodes.Clear()
+            Nascosti.Clear()
         End Sub
 
         Public Sub New()
@@ -121,9 +122,18 @@ Namespace DevComponents.AdvTree
         End Property
 
         ' Searches every level for the first node with the given name.
+        ' Hidden nodes (out of the tree until shown again), which FindNodeByName finds as the real tree does.
+        Friend ReadOnly Nascosti As New List(Of Node)
+
         Public Function FindNodeByName(name As String) As Node
             Dim found As Node() = _nodes.Find(name, True)
-            Return If(found.Length > 0, found(0), Nothing)
+            If found.Length > 0 Then Return found(0)
+            For Each n As Node In Nascosti
+                If String.Equals(n.Name, name, StringComparison.OrdinalIgnoreCase) Then Return n
+                Dim sotto As Node() = n.Nodes.Find(name, True)
+                If sotto.Length > 0 Then Return sotto(0)
+            Next
+            Return Nothing
         End Function
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit

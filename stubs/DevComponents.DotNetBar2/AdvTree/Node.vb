@@ -73,6 +73,7 @@ Namespace DevComponents.AdvTree
         Private _checkBoxVisible As Boolean
         Private _hiddenFrom As System.Windows.Forms.TreeNodeCollection
         Private _hiddenAt As Integer
+        Private _hiddenTree As AdvTree
 
         ' A tree shows check boxes once one of its nodes asks for one.
         Public Property CheckBoxVisible As Boolean
@@ -85,7 +86,7 @@ Namespace DevComponents.AdvTree
             End Set
         End Property
 
-        ' A hidden node leaves its parent's list and comes back at the same place when shown.
+        ' A hidden node leaves its parent's list (its tree still finds it by name) and comes back at the same place when shown.
         Public Property Visible As Boolean
             Get
                 Return _hiddenFrom Is Nothing
@@ -94,10 +95,18 @@ Namespace DevComponents.AdvTree
                 If Not value AndAlso _hiddenFrom Is Nothing AndAlso TreeView IsNot Nothing Then
                     _hiddenFrom = If(MyBase.Parent Is Nothing, TreeView.Nodes, MyBase.Parent.Nodes)
                     _hiddenAt = Index
+                    _hiddenTree = TryCast(TreeView, AdvTree)
+                    If _hiddenTree IsNot Nothing Then
+                        ' a node of the same name hidden before (a tree filled again) gives way to this one
+                        _hiddenTree.Nascosti.RemoveAll(Function(n) String.Equals(n.Name, Name, StringComparison.OrdinalIgnoreCase))
+                        _hiddenTree.Nascosti.Add(Me)
+                    End If
                     Remove()
                 ElseIf value AndAlso _hiddenFrom IsNot Nothing Then
                     _hiddenFrom.Insert(Math.Min(_hiddenAt, _hiddenFrom.Count), Me)
                     _hiddenFrom = Nothing
+                    If _hiddenTree IsNot Nothing Then _hiddenTree.Nascosti.Remove(Me)
+                    _hiddenTree = Nothing
                 End If
             End Set
         End Property
