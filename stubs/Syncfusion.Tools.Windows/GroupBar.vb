@@ -54,6 +54,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Set
         End Property
 
+        ' A header is as high as its text needs at least (Mono draws no text on a button lower than its line).
         ' The selected item's client fills the middle; headers up to it dock at the top, the others at the bottom
         ' (WinForms docks the controls added last first, so the fill goes in first).
         Private Sub Disponi()
@@ -68,7 +69,7 @@ Namespace Syncfusion.Windows.Forms.Tools
                 If i < 0 OrElse i >= GroupBarItems.Count Then Continue For
                 Dim it = GroupBarItems(i), n = i
                 If Not it.Visible Then Continue For
-                Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = GroupBarItemHeight, .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
+                Dim b As New System.Windows.Forms.Button With {.Text = it.Text, .Height = Math.Max(GroupBarItemHeight, If(it.Font, Font).Height + 12), .Dock = If(i <= _selected, System.Windows.Forms.DockStyle.Top, System.Windows.Forms.DockStyle.Bottom), .BackColor = HeaderBackColor, .FlatStyle = System.Windows.Forms.FlatStyle.Flat}
                 If it.Font IsNot Nothing Then b.Font = it.Font
                 If GroupBarItemCursor IsNot Nothing Then b.Cursor = GroupBarItemCursor
                 AddHandler b.Click, Sub() SelectedItem = n
@@ -78,6 +79,12 @@ Namespace Syncfusion.Windows.Forms.Tools
                 Controls.Add(b)
             Next
             ResumeLayout()
+        End Sub
+
+        ' the headers follow a change of the bar's font (026's drawing sets it after its items)
+        Protected Overrides Sub OnFontChanged(e As EventArgs)
+            MyBase.OnFontChanged(e)
+            Disponi()
         End Sub
 
         ' The cursor over the item headers; the rest is kept as set (images, tooltips, touch size, splitter colour ...).

@@ -98,9 +98,22 @@ Namespace Syncfusion.Windows.Forms.Tools
             End Get
         End Property
 
+        ' TabPages.Clear empties the control without a ControlRemoved per page: that event tells of a page closed
+        ' (030's DXF viewer drops the closed tab's folder from its saved list, and rebuilds its tabs with Clear).
+        Private svuotando As Boolean
+
+        Friend Sub Svuota()
+            svuotando = True
+            Try
+                Controls.Clear()
+            Finally
+                svuotando = False
+            End Try
+        End Sub
+
         Protected Overrides Sub OnControlRemoved(e As System.Windows.Forms.ControlEventArgs)
             If _selectedIndex >= Controls.Count Then _selectedIndex = Controls.Count - 1
-            MyBase.OnControlRemoved(e)
+            If Not svuotando Then MyBase.OnControlRemoved(e)
             PerformLayout()
             Invalidate()
         End Sub

@@ -44,7 +44,7 @@ Namespace Syncfusion.Windows.Forms.Tools
         End Sub
 
         Public Sub Clear()
-            _owner.Controls.Clear()
+            _owner.Svuota()
         End Sub
 
         Public Function Contains(page As System.Windows.Forms.Control) As Boolean

@@ -58,6 +58,15 @@ Public Class FormsTests
             Assert.Equal(TERMOLOG.DXF_Viewer.DXFViewer.E_APPLICAZIONE.PontiFEM, v.Applicazione)
         End Using
     End Sub
+    ' drawing: the side panel (tree, materials, DXF viewer ...) keeps its width in a full window (it was squeezed to
+    ' its 25 px minimum, the DXF viewer out of sight)
+    <Fact>
+    Public Sub DrawingSidePanelIsWide()
+        Using f As New Form With {.Size = New Size(1280, 800)}, c As New ctrDisegno With {.Dock = DockStyle.Fill}
+            f.Controls.Add(c) : f.Show() : Application.DoEvents()
+            Assert.True(Ctl(c, "GroupBarRight").Width > 300)
+        End Using
+    End Sub
     ' new project (without the wizard, as frmMain's IO_Nuovo(True)): an empty bridge with the default materials, open
     <Fact>
     Public Sub NewProjectFromMainWindow()

@@ -45,6 +45,43 @@ Public Class ViewerTests
             Dim img = CType(pct.Image, Bitmap)
             Assert.True(IsDark(img.GetPixel(100, 75)))
         End Using
+        ' a drawing surface left to the finalizer after its bitmap was disposed ended the program under Mono
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
+    End Sub
+
+    ' The tabs are rebuilt at each refresh: the folders the user added stay in the saved list (only a tab the user
+    ' closes drops its folder).
+    <Fact>
+    Public Sub RefreshKeepsTheUsersFolders()
+        Dim ini = NewFolder(), lista = Path.Combine(ini, "CartelleDXF.txt")
+        File.WriteAllLines(lista, {NewFolder(), NewFolder()})
+        Using f As New Form With {.Size = New Size(400, 600)}, v As New DXFViewer With {.Dock = DockStyle.Fill}
+            f.Controls.Add(v)
+            f.Show()
+            v.CartellaDXF = NewFolder()
+            v.CartellaINI = ini
+            v.Aggiorna()
+            v.Aggiorna()
+            Application.DoEvents()
+        End Using
+        Assert.Equal(2, File.ReadAllLines(lista).Length)
+    End Sub
+
+    ' A new listing stops the previews still being drawn and gets its own.
+    <Fact>
+    Public Sub NewPreviewsAfterStoppingTheRunningOnes()
+        Dim folder = NewFolder()
+        Dim primi = Enumerable.Range(0, 30).Select(Function(i) WriteDxf(folder, Guid.NewGuid().ToString("N") & ".dxf")).ToList()
+        Dim ultimo = WriteDxf(folder, Guid.NewGuid().ToString("N") & ".dxf")
+        Using v As New DXFViewer()
+            v.generaAnteprime(primi, False, 150, 200, Drawing2D.SmoothingMode.HighQuality)
+            Threading.Thread.Sleep(20)
+            v.terminaThreadAnteprime()
+            v.generaAnteprime(New List(Of String) From {ultimo}, False, 150, 200, Drawing2D.SmoothingMode.HighQuality)
+            v.attendiAnteprime()
+        End Using
+        Assert.True(File.Exists(Path.Combine(Path.GetTempPath(), Path.GetFileName(ultimo) & ".jpg")))
     End Sub
 
     Private Shared Function Listed(viewMode As DXFViewer.E_VIEW) As String()

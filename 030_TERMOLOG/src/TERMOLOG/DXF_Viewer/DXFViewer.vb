@@ -892,9 +892,14 @@ Public Class DXFViewer
         thAnteprima.Join()
     End Sub
 
+    ' The running thread is asked to stop before its next file and awaited: under Mono, Thread.Abort of a thread
+    ' inside a GDI+ call ends the whole program ("Cannot transition thread ... from STATE_BLOCKING").
+    Private Shared fermaAnteprime As Boolean
     Public Sub terminaThreadAnteprime()
         If Not IsNothing(thAnteprima) AndAlso thAnteprima.IsAlive Then
-            thAnteprima.Abort()
+            fermaAnteprime = True
+            thAnteprima.Join()
+            fermaAnteprime = False
         End If
     End Sub
 
@@ -904,6 +909,7 @@ Public Class DXFViewer
             Const ALTEZZA_TESTO As Integer = 16
 
             For Each nomefile As String In listaFile
+                If fermaAnteprime Then Exit For
                 Dim graphics3D As GDIGraphics3D = Nothing
 
                 Dim bounds As New WW.Math.Bounds3D()
@@ -985,6 +991,7 @@ Public Class DXFViewer
 
                 ' The file is written in PNG format; the .jpg suffix only forms the name.
                 bmp.Save(nomeImg, Imaging.ImageFormat.Png)
+                g.Dispose()
                 bmp.Dispose()
                 bmp = Nothing
 

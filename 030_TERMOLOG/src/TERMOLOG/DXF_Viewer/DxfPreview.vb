@@ -169,6 +169,7 @@ Public Class DxfPreview
         pct.SizeMode = PictureBoxSizeMode.CenterImage
         ' The control gets its own copy so the working bitmap can be disposed at once.
         pct.Image = b.Clone
+        g.Dispose()
         b.Dispose()
         b = Nothing
     End Sub
@@ -325,6 +326,7 @@ Public Class DxfPreview
         g.DrawString(strCaption, TERMOLOG.Strumenti.Programma.fontNuovoPiccolo, Brushes.Black, rcx, str)
         b.Save(fileimg, ImageFormat.Png)
         pct.Image = b.Clone
+        g.Dispose()
         b.Dispose()
         b = Nothing
 
@@ -433,6 +435,7 @@ Public Class DxfPreview
         b.Save(fileimg, ImageFormat.Jpeg)
         pct.SizeMode = PictureBoxSizeMode.CenterImage
         pct.Image = b.Clone
+        g.Dispose()
         b.Dispose()
         ' Lets pending paint messages run so the new image shows before the caller continues.
         Application.DoEvents()
