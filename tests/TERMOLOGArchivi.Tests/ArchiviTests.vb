@@ -33,6 +33,15 @@ Public Class ArchiviTests
         Assert.Equal(0.2926, p.U, 3)
     End Sub
 
+    ' The structure archive tree of 021 (ctrSELEZIONE_Strutture) asks every kind as 1000: the shipped wall is in it,
+    ' upright (a wall without its disposition was listed among the roofs of the envelope's menus).
+    <Fact> Sub Albero_dell_archivio_elenca_la_parete_verticale()
+        Dim c As New Elementi.clCollezioneOpache()
+        c.RetrieveFromDBFast(ArchivioGenerale(), 1000, 10, "", False)
+        Dim p = c.Single(Function(o) o.Nome = "Parete in mattoni pieni isolata")
+        Assert.Equal("Verticale", p.Disposizione)
+    End Sub
+
     <Fact> Sub Trasmittanza_strati_liminari_per_conduttanza_e_lambda_nulla_esclusa()
         Dim liminare As New Elementi.Materiale With {.Tipo = 0, .Lambda = 4, .Spessore = 300}
         Dim vuoto As New Elementi.Materiale With {.Tipo = 2, .Lambda = 0, .Spessore = 100}

@@ -27,7 +27,8 @@ Namespace Elementi
         ''' Kinds of structure to load: ALL, or a mask of Opaca.E_TIPO values compared with TipoOpaca.
         ''' </summary>
         Public Enum ETIPOSTRUTTURA
-            ALL = -1
+            ' every kind: 021's structure archive tree (ctrSELEZIONE_Strutture) asks it as 1000
+            ALL = 1000
             OPACHE = Opaca.E_TIPO.PARETE Or Opaca.E_TIPO.PORTA Or Opaca.E_TIPO.PAVIMENTO Or Opaca.E_TIPO.COPERTURA Or Opaca.E_TIPO.CASSONETTO Or Opaca.E_TIPO.SOFFITTO
             ' one kind each, as part 009's structure tree asks (OGGETTO: the roller-shutter boxes)
             PARETE = Opaca.E_TIPO.PARETE
