@@ -73,4 +73,12 @@ Public Class FinestraPulsantiTests
         Assert.True(CBool(Campo(aperto, "LavoroSuArchivio")))
     End Sub
 
+    ' The envelope's background buttons (under Spezza Muro) and the alignment choices of the structure window show the
+    ' captions their callers mean, not the resource's name.
+    <Fact> Sub Pulsanti_dello_sfondo_e_allineamenti_hanno_il_loro_testo()
+        Dim rm As New Resources.ResourceManager("Termolog.Resources", GetType(Termolog.frmTermolog).Assembly)
+        For Each n In {"String1", "String2", "String3", "String20", "String21", "String22", "String23", "String24", "String25", "String26", "String27", "String42"}
+            Assert.DoesNotContain("String", rm.GetString(n))
+        Next
+    End Sub
 End Class
