@@ -142,6 +142,22 @@ Public Class ImpiantiCalcoloTests
         End Using
     End Sub
 
+    ' A radiator added on the drawing (the Emissione > Radiatore click, Aggiungi_Impianto_Radiatore) is drawn on the
+    ' plant's canvas when the drawing is refreshed: its shape, with the radiator's id, lies on the Radiatori layer.
+    <Fact>
+    Public Sub RadiatoreAggiunto_DisegnatoSulDisegno()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            ig.Aggiungi_Impianto_Radiatore(0, 0)
+            ig.Aggiorna(True)
+            Dim rad = ig.pImpianto.collOggetti.OfType(Of clRadiatore)().Single()
+            Dim forme = ig.D2DImpianto.LayerCollection.Cast(Of Bralerex.XCAD2D.D2D.Entities.Layer)().Where(Function(l) l.Name = "Radiatori").SelectMany(Function(l) l.Shapes.Cast(Of Bralerex.XCAD2D.D2D.Entities.Shape)())
+            Assert.Contains(forme, Function(s) s.Id.StartsWith("R|") AndAlso s.Id.Contains(rad.GUID))
+        End Using
+    End Sub
+
     Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x

@@ -184,7 +184,7 @@ Partial Public Class IG
 
     Private Property p_LastGUIDImpianti As String '27/12/18 da dentro udima versione
 
-    Private Property p_Disegno As DrawImpianto
+    Private Property p_Disegno As New DrawImpianto
     Private Property pListaPuntiRicLocale As List(Of PointF)
     Public Property btnInvolucro_3D_Checked As Boolean
 

@@ -741,7 +741,7 @@ Namespace TERMOLOG.IG.Disegno
 
                                 'SE L'OGGETTO è UN RADIATORE
 
-                            Case clClasseBase.E_TIPO_OGGETTO.TERMINALE
+                            Case clClasseBase.E_TIPO_OGGETTO.RADIATORE
                                 Dim radiatore As clRadiatore = oggetto
                                 px = oxz + oggetto.istanzaDisegno.Punti(0).X * scala
                                 py = oyz - oggetto.istanzaDisegno.Punti(0).Y * scala
