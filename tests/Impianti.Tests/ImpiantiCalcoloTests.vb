@@ -24,12 +24,11 @@ Public Class ImpiantiCalcoloTests
             Next
             gen.istanzaDisegno.Punti.Add(New PointF(0, 0)) : gen.istanzaDisegno.Porte.Add(New clPorta(0, 0))
             rad.istanzaDisegno.Punti.Add(New PointF(5, 0)) : rad.istanzaDisegno.Porte.Add(New clPorta(5, 0))
-            ' the pipe drawn from the generator to the radiator, as two clicks give it
+            ' the pipe drawn from the generator to the radiator, as two clicks give it (its drawing gives it its two ports)
             ig.pListaCLIC = New List(Of PointF) From {New PointF(0, 0), New PointF(5, 0)}
             ig.Aggiungi_Impianto_Tubo(0, 0)
             Dim tubo = imp.collOggetti.OfType(Of clTubo).Single()
             tubo.FiInt = 16
-            tubo.istanzaDisegno.Porte.AddRange({New clPorta(0, 0), New clPorta(5, 0)})
             ' what CalcoloSenzaRisultati does after the licence check
             ig.Impianti_EliminaRisultati()
             ig.Impianti_EliminaTubiNulli()
@@ -155,6 +154,70 @@ Public Class ImpiantiCalcoloTests
             Dim rad = ig.pImpianto.collOggetti.OfType(Of clRadiatore)().Single()
             Dim forme = ig.D2DImpianto.LayerCollection.Cast(Of Bralerex.XCAD2D.D2D.Entities.Layer)().Where(Function(l) l.Name = "Radiatori").SelectMany(Function(l) l.Shapes.Cast(Of Bralerex.XCAD2D.D2D.Entities.Shape)())
             Assert.Contains(forme, Function(s) s.Id.StartsWith("R|") AndAlso s.Id.Contains(rad.GUID))
+        End Using
+    End Sub
+
+    ' The radiator's panel shown again (added on the drawing, then double-clicked in the side bar's tree): its model
+    ' list holds each archive model once.
+    <Fact>
+    Public Sub Radiatore_ModelliUnaVoltaSola()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Assert.True(New clRadiatore With {.Marca = "Esempio", .Modello = "Tubolare 900", .Qn = 95, .n = 1.3}.writeOnDB(Nothing, False) > 0)
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            Dim rad As New clRadiatore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.RADIATORE}
+            rad.istanzaDisegno.Livello = ig.pEdificio.Livelli(0).Nome
+            ig.pImpianto.collOggetti.Add(rad)
+            Dim pannello As TERMOLOG.IG.ctrRadiatore = Nothing
+            For volta = 1 To 2
+                GetType(TERMOLOG.IG.IG).GetMethod("Impianti_MostraProprietà", flags).Invoke(ig, {rad})
+                pannello = FindAll(ig).OfType(Of TERMOLOG.IG.ctrRadiatore)().Single()
+                Dim fine = Date.Now.AddSeconds(20)
+                Do While Not pannello.Enabled AndAlso Date.Now < fine
+                    Application.DoEvents()
+                Loop
+            Next
+            Dim modelli = CType(pannello.Controls.Find("cmbElementoArchivio", True)(0), ComboBox)
+            Dim archivio As New clCollezioneRadiatori
+            archivio.readFromDB(Nothing, "", " ASC", 0)
+            Assert.Equal(archivio.Count, modelli.Items.Count)
+        End Using
+    End Sub
+
+    ' The button beside the radiator panel's model list opens the plant window's archive on the radiators.
+    <Fact>
+    Public Sub Radiatore_PulsanteArchivioApreIRadiatori()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            Dim rad As New clRadiatore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.RADIATORE}
+            rad.istanzaDisegno.Livello = ig.pEdificio.Livelli(0).Nome
+            ig.pImpianto.collOggetti.Add(rad)
+            GetType(TERMOLOG.IG.IG).GetMethod("Impianti_MostraProprietà", flags).Invoke(ig, {rad})
+            Dim pannello = FindAll(ig).OfType(Of TERMOLOG.IG.ctrRadiatore)().Single()
+            Dim fine = Date.Now.AddSeconds(20)
+            Do While Not pannello.Enabled AndAlso Date.Now < fine
+                Application.DoEvents()
+            Loop
+            Dim vista As Object = Nothing
+            Dim t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   Dim v = Application.OpenForms.OfType(Of frmView)().FirstOrDefault()
+                                   If v Is Nothing Then Return
+                                   t.Stop()
+                                   vista = GetType(frmView).GetField("pView", flags).GetValue(v)
+                                   v.Close()
+                               End Sub
+            t.Start()
+            ' the button's click (the window is not shown, so its handler is called as the click calls it)
+            GetType(TERMOLOG.IG.ctrRadiatore).GetMethod("Button2_Click", flags).Invoke(pannello, {Nothing, EventArgs.Empty})
+            t.Dispose()
+            Assert.Equal(frmView.E_VIEW.RADIATORI, vista)
         End Using
     End Sub
 

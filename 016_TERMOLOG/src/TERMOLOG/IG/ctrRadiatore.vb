@@ -344,7 +344,9 @@ Public Class ctrRadiatore
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        ' Runs off the UI thread, so it fills only the list and touches no controls.
+        ' Runs off the UI thread, so it fills only the list and touches no controls. The panel is reused for every
+        ' radiator shown, so the list is emptied first (the load appends).
+        lista.Clear()
         lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.Radiatore)
     End Sub
 
