@@ -221,6 +221,25 @@ Public Class ImpiantiCalcoloTests
         End Using
     End Sub
 
+    ' The plant window's ribbon at the window's size (1280 wide): the first tab's Emissione button (btnImpianto_Radiatore,
+    ' where the radiator is drawn from) lies inside the window, on the ribbon.
+    <Fact>
+    Public Sub Emissione_NellaBarraDentroLaFinestra()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Using f As New frmMainImpianti, finestra As New Form With {.StartPosition = FormStartPosition.Manual, .Location = Point.Empty, .ClientSize = f.ClientSize}
+            Dim emissione = GetType(frmMainImpianti).GetProperty("btnImpianto_Radiatore", flags).GetValue(f)
+            Dim ribbon = f.Controls.Find("RibbonControl2", True)(0)
+            finestra.Controls.Add(ribbon)
+            finestra.Show()
+            Application.DoEvents()
+            Dim pulsante = FindAll(ribbon).OfType(Of Button)().Single(Function(b) b.Tag Is emissione)
+            Dim posto = finestra.RectangleToClient(pulsante.RectangleToScreen(pulsante.ClientRectangle))
+            Assert.True(pulsante.Visible)
+            Assert.InRange(posto.Right, 1, finestra.ClientSize.Width)
+            Assert.InRange(posto.Bottom, 1, ribbon.Bottom)
+        End Using
+    End Sub
+
     Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x
