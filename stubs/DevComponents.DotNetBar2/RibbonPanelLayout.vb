@@ -23,7 +23,10 @@ Namespace DevComponents.DotNetBar
             Dim risultato = aggancio.Layout(container, e)
             Dim ribbon = TryCast(p.Parent, RibbonControl)
             If ribbon Is Nothing OrElse ribbon.PannelloMostrato IsNot p OrElse Not p.Visible OrElse p.Dock <> System.Windows.Forms.DockStyle.Fill Then Return risultato
+            If Not ribbon.Items.OfType(Of RibbonTabItem)().Any(Function(t) t.Panel Is p AndAlso t.Checked) Then Return risultato
+            ' the width the ribbon gives the panel (its own bounds may not follow the ribbon's yet)
             Dim r = p.DisplayRectangle
+            r.Width = ribbon.DisplayRectangle.Width - p.Padding.Horizontal
             Dim barre = p.Controls.OfType(Of RibbonBar)().Where(Function(b) b.Visible AndAlso b.Dock = System.Windows.Forms.DockStyle.Left).OrderBy(Function(b) b.Left).ToList()
             If barre.Count = 0 OrElse barre.Max(Function(b) b.Right) <= r.Right OrElse barre.Any(Function(b) b.FlowDirection <> System.Windows.Forms.FlowDirection.LeftToRight) Then
                 ribbon.AltezzaPerPannello(0)
