@@ -16,12 +16,13 @@ Namespace DevComponents.DotNetBar
                 System.Windows.Forms.TextFormatFlags.HorizontalCenter Or System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.WordBreak)
         End Sub
 
-        ''' <summary>The super tooltip's header, the tooltip, else the name without its lower-case prefix and up to its last underscore (btnIndietro: Indietro).</summary>
+        ''' <summary>The super tooltip's header, the tooltip, else the name without its lower-case prefix and up to its last underscore (btnIndietro: Indietro); none for a default name.</summary>
         Friend Function Didascalia() As String
             Dim info As SuperTooltipInfo = Nothing
             If SuperTooltip.DiOgniElemento.TryGetValue(Me, info) AndAlso Not String.IsNullOrEmpty(info.HeaderText) Then Return info.HeaderText
             If Not String.IsNullOrEmpty(Tooltip) Then Return Tooltip
-            If String.IsNullOrEmpty(Name) Then Return ""
+            ' a designer's default name (ButtonX1) says nothing
+            If String.IsNullOrEmpty(Name) OrElse System.Text.RegularExpressions.Regex.IsMatch(Name, "^ButtonX\d*$") Then Return ""
             Dim n As String = Name.Substring(Name.LastIndexOf("_"c) + 1)
             Return System.Text.RegularExpressions.Regex.Replace(n, "^[a-z]+(?=[A-Z])", "")
         End Function
