@@ -124,6 +124,19 @@ Public Class ctrPINBase
 
 #Region "Interfaccia Privata"
 
+  ''' <summary>
+  ''' The holder is as wide as the sheets' fields reach: the font scales the sheets, not the holder's minimum width.
+  ''' </summary>
+  Private Sub PanelContenuto_Layout(sender As Object, e As LayoutEventArgs) Handles PanelContenuto.Layout
+    Dim larghezza As Integer = PanelContenuto.MinimumSize.Width
+    For Each foglio As Control In PanelContenuto.Controls
+      For Each c As Control In foglio.Controls
+        larghezza = Math.Max(larghezza, c.Right + c.Margin.Right)
+      Next
+    Next
+    If larghezza > PanelContenuto.MinimumSize.Width Then PanelContenuto.MinimumSize = New Size(larghezza, 0)
+  End Sub
+
   Private Sub PanelContenuto_Paint(sender As Object, e As PaintEventArgs) Handles TableLayoutPanel1.Paint
     On Error Resume Next
 
