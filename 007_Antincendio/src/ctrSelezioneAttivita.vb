@@ -132,7 +132,9 @@ Public Class ctrSelezioneAttivita
         ch.CheckBoxStyle = DotNetBar.eCheckBoxStyle.RadioButton
         ch.CheckBoxImageChecked = ImmagineAttività(att, True)
         ch.CheckBoxImageUnChecked = ImmagineAttività(att, False)
-        ch.Size = ch.CheckBoxImageUnChecked.Size
+        ' The activity's description captions the box, and the box is wide enough for it beside the image.
+        ch.Text = LOGICAL_Strumenti.Utility.Enumeratori.Enumeratori.GetEnumDescription(att)
+        ch.Size = New Size(Math.Max(ch.CheckBoxImageUnChecked.Width, 280), Math.Max(ch.CheckBoxImageUnChecked.Height, 80))
         pnlAttività.Controls.Add(ch)
         ' Anchored to the top only, so the image shifts by half of any panel width change and the
         ' pair stays centred.
