@@ -216,6 +216,29 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' The PIN 1 panel of a new case: its sheets, which the font scales, lie whole within the sheets' holder (the holder
+    ' kept its designed 905 px and cut off their right part).
+    <Fact>
+    Public Sub PannelloPIN1_FogliInteri()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_fogli_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        Antincendio.clPratica.Nuovo()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Using f As New Form With {.Size = New Size(1200, 800)}, pannello As New Antincendio.ctrPIN1
+            f.Controls.Add(pannello)
+            f.Show()
+            pannello.New_Load()
+            Dim contenitore = pannello.Controls.Find("PanelContenuto", True)(0)
+            For Each foglio As Control In contenitore.Controls
+                For Each campo As Control In foglio.Controls
+                    Assert.True(campo.Right <= contenitore.Width, foglio.Name & "." & campo.Name & " ends at " & campo.Right & " > " & contenitore.Width)
+                Next
+            Next
+            f.Close()
+        End Using
+    End Sub
+
     ' The prototype of the case database as the README's start steps put it in the user's archive folder.
     Private Shared Sub PrototipoInstallato()
         Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)
