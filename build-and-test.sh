@@ -14,8 +14,8 @@ for proj in tests/*/*.vbproj tests/*/*.csproj; do
   dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"
   out=$(timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
   # Mono itself now and then aborts (a libgdiplus double free) or spins in its timer thread while unloading the
-  # tests' domain: a run that ends without its summary is run once more.
-  if ! echo "$out" | grep -qE "Total: [0-9]+"; then
+  # tests' domain: a run that ends without its summary is run once more; so is one whose Xvfb (-a) was not up in time.
+  if ! echo "$out" | grep -qE "Total: [0-9]+" || echo "$out" | grep -q "Could not open display"; then
     echo "$out" | tail -5
     out=$(timeout 900 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1); rc=$?
   fi
