@@ -211,4 +211,18 @@ Public Class IGLocaleTests
             Assert.InRange(muro.Grafica.Punti(1).X, 7.9, 8.1)
         End Using
     End Sub
+
+    ' The drawing as the IG sets it up: the designer paints every shape shifted by its horizontal ruler's start,
+    ' which the IG's configuration sets to 0 (MarginX), so a wall is drawn where its clicks were (the designer's own
+    ' default start, 20 pixels, put every wall 20 pixels right of the ruler and of the room a user then drew on it).
+    <Fact>
+    Public Sub MuriDisegnatiDoveCliccati()
+        Using ig As New TERMOLOG.IG.IG
+            ig.Size = New Size(800, 600)
+            ig.IO_Nuovo()
+            ig.initD2D()
+            Assert.Equal(0, ig.D2DImpianto.rbHorizontal.StartPoint)
+            Assert.Equal(ig.D2DImpianto.ClientRectangle.Width - 1, CInt(ig.D2DImpianto.PaperWidth))
+        End Using
+    End Sub
 End Class

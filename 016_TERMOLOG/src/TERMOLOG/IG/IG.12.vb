@@ -26,7 +26,7 @@ Partial Public Class IG
     ''' Guid of the shape under the mouse, or "" when none.
     ''' </summary>
     Private Property p_LastShape As String
-    Private Property p_Config As Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
+    Private Property p_Config As New Bralerex.XCAD2D.D2D.Entities.DesignerConfiguration
 
     '###############################################################################################
     '###############################################################################################
