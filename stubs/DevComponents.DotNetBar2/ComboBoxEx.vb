@@ -1,4 +1,5 @@
-' Stand-in for DevComponents.DotNetBar.Controls.ComboBoxEx: a Windows Forms ComboBox.
+' Stand-in for DevComponents.DotNetBar.Controls.ComboBoxEx: a Windows Forms ComboBox; with nothing chosen it shows its
+' watermark text (grey, inside the box).
 Namespace DevComponents.DotNetBar.Controls
     Public Class ComboBoxEx
         Inherits System.Windows.Forms.ComboBox
@@ -14,7 +15,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property Style As eDotNetBarStyle
         Public Property FocusCuesEnabled As Boolean
-        Public Property WatermarkEnabled As Boolean
+        Public Property WatermarkEnabled As Boolean = True
         Public Property UseCustomBackColor As Boolean
         Public Property DropDownColumns As String
 
@@ -34,7 +35,37 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property WatermarkBehavior As eWatermarkBehavior
         Public Property WatermarkFont As System.Drawing.Font
-        Public Property WatermarkText As String = ""
+        Public Property WatermarkText As String
+            Get
+                Return _watermarkText
+            End Get
+            Set(value As String)
+                _watermarkText = If(value, "")
+                Invalidate()
+            End Set
+        End Property
+        Private _watermarkText As String = ""
+
+        ' The watermark is drawn over the text part of the box (not its button), with no child control: a change
+        ' listener that hooks only leaf controls keeps seeing the box.
+        Private Function MostraWatermark() As Boolean
+            Return WatermarkEnabled AndAlso Not String.IsNullOrEmpty(WatermarkText) AndAlso SelectedIndex < 0 AndAlso (DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList OrElse Text = "")
+        End Function
+
+        Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+            MyBase.WndProc(m)
+            If m.Msg = &HF AndAlso MostraWatermark() Then
+                Dim r As New System.Drawing.Rectangle(2, 2, Math.Max(0, Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth - 4), Math.Max(0, Height - 4))
+                Using g As System.Drawing.Graphics = CreateGraphics()
+                    System.Windows.Forms.TextRenderer.DrawText(g, WatermarkText, If(WatermarkFont, Font), r, System.Drawing.SystemColors.GrayText, System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.Left Or System.Windows.Forms.TextFormatFlags.EndEllipsis)
+                End Using
+            End If
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
+            Invalidate()
+        End Sub
 
         ' Owner-drawn like the original: each item is drawn as its text.
         Protected Overrides Sub OnDrawItem(e As System.Windows.Forms.DrawItemEventArgs)
@@ -78,6 +109,7 @@ Namespace DevComponents.DotNetBar.Controls
             End If
             _indicePrecedente = SelectedIndex
             MyBase.OnSelectedIndexChanged(e)
+            Invalidate()
         End Sub
     End Class
 End Namespace
