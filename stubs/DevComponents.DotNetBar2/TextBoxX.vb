@@ -1,38 +1,31 @@
 ' Stand-in for DevComponents.DotNetBar.Controls.TextBoxX: a Windows Forms TextBox; an empty box shows its watermark text
-' (grey, inside the box) until it gets the focus.
+' (grey, drawn inside the box) until it gets the focus.
 Namespace DevComponents.DotNetBar.Controls
     Public Class TextBoxX
         Inherits System.Windows.Forms.TextBox
 
         Public Property WatermarkBehavior As eWatermarkBehavior
+        ' The watermark is drawn (WndProc below), not a child control: 004's DataChangeListener hooks only boxes without
+        ' children, so a box with a child label lost its changes.
         Public Property WatermarkText As String
             Get
-                Return _watermark.Text
+                Return _watermarkText
             End Get
             Set(value As String)
-                _watermark.Text = If(value, "")
-                ShowWatermark()
+                _watermarkText = If(value, "")
+                Invalidate()
             End Set
         End Property
-        Private ReadOnly _watermark As New System.Windows.Forms.Label With {.AutoSize = False, .Dock = System.Windows.Forms.DockStyle.Fill, .ForeColor = System.Drawing.Color.Gray, .Visible = False}
-
-        Public Sub New()
-            Controls.Add(_watermark)
-            AddHandler _watermark.Click, Sub() Focus()
-        End Sub
-
-        Private Sub ShowWatermark()
-            _watermark.Visible = WatermarkEnabled AndAlso _watermark.Text <> "" AndAlso Text = "" AndAlso Not Focused
-        End Sub
+        Private _watermarkText As String = ""
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
-            ShowWatermark()
+            Invalidate()
         End Sub
 
         Protected Overrides Sub OnLeave(e As EventArgs)
             MyBase.OnLeave(e)
-            ShowWatermark()
+            Invalidate()
         End Sub
         Public Property WatermarkColor As System.Drawing.Color
 
@@ -52,7 +45,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Protected Overrides Sub OnEnter(e As EventArgs)
             MyBase.OnEnter(e)
-            _watermark.Visible = False
+            Invalidate()
             If AutoSelectAll Then SelectAll()
         End Sub
 
