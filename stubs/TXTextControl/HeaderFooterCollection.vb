@@ -28,6 +28,8 @@ Namespace TXTextControl
         End Function
 
         Public Sub Remove(kind As HeaderFooterType)
+            Dim active = owner.activeHeaderFooter
+            If active IsNot Nothing AndAlso items.Contains(active) AndAlso (kind And active.Type) = active.Type Then owner.ActivateHeaderFooter(Nothing)
             items.RemoveAll(Function(h) (kind And h.Type) = h.Type)
         End Sub
 

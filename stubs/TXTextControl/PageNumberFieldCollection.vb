@@ -13,6 +13,7 @@ Namespace TXTextControl
         Public Overloads Function Add(field As PageNumberField) As Boolean
             MyBase.Add(field)
             hf.Parts.Add(field)
+            hf.NotifyChanged()
             Return True
         End Function
     End Class

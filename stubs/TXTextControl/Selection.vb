@@ -58,6 +58,7 @@ Namespace TXTextControl
                 value = If(value, "")
                 If tc Is Nothing Then
                     hf.Parts.Add(value)
+                    hf.NotifyChanged()
                     Return
                 End If
                 Dim s = tc.SelectionStart

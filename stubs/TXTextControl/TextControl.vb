@@ -8,7 +8,7 @@ Namespace TXTextControl
         Friend ReadOnly TableList As New List(Of Table)
         Friend ReadOnly ImageList As New List(Of Image)
         Private ReadOnly tracked As New List(Of ITracked)
-        Private activeHeaderFooter As HeaderFooter
+        Friend activeHeaderFooter As HeaderFooter
         Private _zoom As Integer = 100
 
         Public Event Changed As EventHandler
@@ -305,6 +305,50 @@ Namespace TXTextControl
             activeHeaderFooter = hf
             If old IsNot Nothing Then RaiseEvent HeaderFooterDeactivated(Me, New HeaderFooterEventArgs(old))
             If hf IsNot Nothing Then RaiseEvent HeaderFooterActivated(Me, New HeaderFooterEventArgs(hf))
+            ShowHeaderFooter(hf)
+        End Sub
+
+        ' The header or footer being edited: a captioned box above (headers) or below (footers) the text that takes what is typed.
+        Private hfPanel As System.Windows.Forms.Panel
+        Private hfLabel As System.Windows.Forms.Label
+        Private hfBox As System.Windows.Forms.TextBox
+        Private hfRefreshing As Boolean
+
+        Private Sub ShowHeaderFooter(hf As HeaderFooter)
+            If hfPanel Is Nothing Then
+                hfBox = New System.Windows.Forms.TextBox With {.Multiline = True, .Dock = System.Windows.Forms.DockStyle.Fill}
+                hfLabel = New System.Windows.Forms.Label With {.Dock = System.Windows.Forms.DockStyle.Left, .Width = 170, .TextAlign = System.Drawing.ContentAlignment.MiddleLeft}
+                hfPanel = New System.Windows.Forms.Panel With {.Height = 64, .Visible = False, .BackColor = System.Drawing.SystemColors.Control}
+                hfPanel.Controls.Add(hfBox)
+                hfPanel.Controls.Add(hfLabel)
+                AddHandler hfBox.TextChanged, Sub()
+                                                  If activeHeaderFooter IsNot Nothing AndAlso Not hfRefreshing Then activeHeaderFooter.SetTypedText(hfBox.Text.Replace(vbCrLf, vbLf))
+                                              End Sub
+            End If
+            ' Beside the text (docked just before it in its container), so the text's first lines stay in sight.
+            Dim holder = If(Parent, CType(Me, System.Windows.Forms.Control))
+            If hfPanel.Parent IsNot holder Then
+                holder.Controls.Add(hfPanel)
+                If holder Is Parent Then holder.Controls.SetChildIndex(hfPanel, holder.Controls.GetChildIndex(Me) + 1)
+            End If
+            hfPanel.Visible = hf IsNot Nothing
+            If hf Is Nothing Then
+                Focus()
+                Return
+            End If
+            Dim footer = hf.Type = HeaderFooterType.Footer OrElse hf.Type = HeaderFooterType.FirstPageFooter
+            hfPanel.Dock = If(footer, System.Windows.Forms.DockStyle.Bottom, System.Windows.Forms.DockStyle.Top)
+            hfLabel.Text = If(footer, "Piè di pagina", "Intestazione") & If(hf.Type = HeaderFooterType.FirstPageHeader OrElse hf.Type = HeaderFooterType.FirstPageFooter, " (prima pagina)", "")
+            HeaderFooterChanged(hf)
+            hfBox.Focus()
+        End Sub
+
+        Friend Sub HeaderFooterChanged(hf As HeaderFooter)
+            If hf IsNot activeHeaderFooter OrElse hfBox Is Nothing Then Return
+            hfRefreshing = True
+            hfBox.Text = hf.GetText().Replace(vbLf, vbCrLf)
+            hfBox.Select(hfBox.TextLength, 0)
+            hfRefreshing = False
         End Sub
 #End Region
 
@@ -488,6 +532,12 @@ Namespace TXTextControl
 #End Region
 
 #Region "Events"
+        ' A click in the main text leaves the header or footer being edited.
+        Protected Overrides Sub OnMouseDown(e As System.Windows.Forms.MouseEventArgs)
+            If activeHeaderFooter IsNot Nothing Then ActivateHeaderFooter(Nothing)
+            MyBase.OnMouseDown(e)
+        End Sub
+
         Protected Overrides Sub OnSelectionChanged(e As EventArgs)
             MyBase.OnSelectionChanged(e)
             RaiseEvent InputPositionChanged(Me, e)

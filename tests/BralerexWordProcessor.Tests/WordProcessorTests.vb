@@ -107,6 +107,24 @@ Public Class WordProcessorTests
         End Using
     End Sub
 
+    <Fact> Sub Intestazione_scritta_salvata_nell_intestazione_del_docx()
+        Dim nome = NuovoFile(".docx")
+        Using f = Apri()
+            f.textControl1.Text = "Corpo"
+            Clicca(f, "mnuFormat_HeadersAndFooters")
+            Dim box = f.textControl1.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of TextBox)()).Single()
+            Assert.True(box.Focused)
+            box.Text = "Studio Rossi"
+            ScegliFile(nome)
+            Clicca(f, "mnuFile_SaveAs")
+        End Using
+        Using z = IO.Compression.ZipFile.OpenRead(nome)
+            Dim leggi = Function(n As String) New StreamReader(z.GetEntry(n).Open()).ReadToEnd()
+            Assert.Contains("Studio Rossi", String.Concat(z.Entries.Where(Function(e) e.FullName.StartsWith("word/header")).Select(Function(e) leggi(e.FullName))))
+            Assert.DoesNotContain("Studio Rossi", leggi("word/document.xml"))
+        End Using
+    End Sub
+
     <Fact> Sub Inserisci_tabella_dal_menu_contestuale()
         Using f = Apri()
             AlProssimoDialogo(Sub(d)
