@@ -237,7 +237,7 @@ Public Class SolareTests
     ' The thermal window on a new project (behind its demo notice), its municipality in the archive with its monthly climate
     ' (the municipality editor's save): three 2 m2 collectors, hot water only, the monthly need typed in and chosen as
     ' the need ("Fabbisogno imposto" of cmbACS), then the calculation the ribbon's button runs.
-    Private Shared Function CalcoloTermicoConFabbisognoInserito(fabbisogno As Double) As TERMOLOG.Archivi.Solare.clSolare
+    Private Shared Function CalcoloTermicoConFabbisognoInserito(fabbisogno As Double, Optional ByRef cartella As String = Nothing) As TERMOLOG.Archivi.Solare.clSolare
         Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
@@ -249,7 +249,7 @@ Public Class SolareTests
             milano.Irradiazione_Diffusa_H_2013(m) = {2, 3, 5, 7, 8, 9, 8, 7, 5, 4, 2, 2}(m)
         Next
         Assert.True(milano.WriteOnDBSqlCE(db))
-        Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
+        cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each d In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
@@ -296,6 +296,21 @@ Public Class SolareTests
         Next
         Assert.True(s.FrazioneSolare_W(7) > s.FrazioneSolare_W(1))
         Assert.True(s.FrazioneSolare_W_TOTALE > 0)
+    End Sub
+
+    ' The report's calculation and summary print the thermal calculation's monthly solar energy and fraction, as its
+    ' results page shows them (they printed the photovoltaic arrays, all 0).
+    <Fact>
+    Public Sub RelazioneTermicaRiportaEnergiaEFrazioneSolare()
+        Dim cartella As String = Nothing
+        Dim s = CalcoloTermicoConFabbisognoInserito(1800, cartella)
+        s.p_chkStampa_Calcoli = True
+        s.p_chkStampa_Riassunto = True
+        s.Stampa(False, False)
+        Dim testo = IO.File.ReadAllText(IO.Directory.GetFiles(cartella, "Relazione_SolareTermico.*").Single())
+        Assert.Contains(vbTab & MonthName(7) & vbTab & Format(s.Q_sol_out_W(7), "0.00"), testo)
+        Assert.Contains(vbTab & MonthName(7) & vbTab & Format(s.FrazioneSolare_W(7) * 100, "0.00"), testo)
+        Assert.Contains(Format(s.FrazioneSolare_W_TOTALE * 100, "#,##0.00"), testo)
     End Sub
 
     ' A new project's choices (its own: monthly solar fractions, preheating only, forced circulation, insulation present)

@@ -35,15 +35,32 @@ Namespace Solare
                 r.Capitolo("Fabbisogno")
                 r.Mensile("Fabbisogno ACS + riscaldamento [kWh]", Function(m) p_QhW(m - 1))
             End If
+            ' The thermal calculation's figures, as its results page shows them (kWh, fractions in %).
             If p_chkStampa_Calcoli Then
                 r.Capitolo("Calcoli")
-                r.Mensile("Energia captata convertita [kWh]", Function(m) p_EnergiaCaptataConvertita(m - 1))
-                r.Mensile("Frazione solare", Function(m) p_f(m - 1))
+                If SiACS Then
+                    r.Mensile("Qgn,out,W fabbisogno per acqua calda sanitaria [kWh]", Function(m) Q_gn_w_out(m))
+                    r.Mensile("Qsol,out,W energia solare prodotta per acqua calda sanitaria [kWh]", Function(m) Q_sol_out_W(m))
+                    r.Mensile("fW frazione solare dell'acqua calda sanitaria [%]", Function(m) FrazioneSolare_W(m) * 100)
+                End If
+                If SiRISC Then
+                    r.Mensile("Qgn,out,H fabbisogno per riscaldamento [kWh]", Function(m) QH_gn_out(m))
+                    r.Mensile("Qsol,out,H energia solare prodotta per riscaldamento [kWh]", Function(m) Q_sol_out_H(m))
+                    r.Mensile("fH frazione solare del riscaldamento [%]", Function(m) FrazioneSolare_H(m) * 100)
+                End If
             End If
             If p_chkStampa_Riassunto Then
                 r.Capitolo("Riassunto")
-                r.Riga("Energia captata convertita annuale [kWh]", Format(p_EnergiaCaptataConvertita.Take(12).Sum(), "0.0"))
-                r.Riga("Fabbisogno annuale [kWh]", Format(p_QhW.Take(12).Sum(), "0.0"))
+                If SiACS Then
+                    r.Riga("Qgn,out,W fabbisogno annuale per acqua calda sanitaria [kWh]", Format(Q_gn_w_out_TOTALE, "#,##0.0"))
+                    r.Riga("Qsol,out,W energia solare annuale per acqua calda sanitaria [kWh]", Format(Q_sol_out_W_TOTALE, "#,##0.0"))
+                    r.Riga("fW frazione solare annuale dell'acqua calda sanitaria [%]", Format(FrazioneSolare_W_TOTALE * 100, "#,##0.00"))
+                End If
+                If SiRISC Then
+                    r.Riga("Qgn,out,H fabbisogno annuale per riscaldamento [kWh]", Format(QH_gn_out_TOTALE, "#,##0.0"))
+                    r.Riga("Qsol,out,H energia solare annuale per riscaldamento [kWh]", Format(Q_sol_out_H_TOTALE, "#,##0.0"))
+                    r.Riga("fH frazione solare annuale del riscaldamento [%]", Format(FrazioneSolare_H_TOTALE * 100, "#,##0.00"))
+                End If
             End If
             r.Salva(foldertemp, If(perDiagnosi, "SolareTermico_" & IO.Path.GetFileNameWithoutExtension(p_pathSlrX), "Relazione_SolareTermico"), apriDOCAllaFine)
         End Sub
