@@ -20,10 +20,8 @@ Namespace CanneFumarie
          <Description("Canna collettiva per più generatore: UNI EN 13384-2")> E_CAMINO_COLLETTIVO
          <Description("Camino singolo per più generatori con collettore: UNI EN 13384-2")> E_CAMINO_CALDAIE_CASCATA
          ' members the CanneFumarie program (010) names
-         GENERATORE_SINGOLO
          GENERATORI_CONDIVISO
          GENERATORI_DISTINTI
-         PROGETTO_GENERICO
       End Enum
 
       Public Enum E_TIPO_CAMINO

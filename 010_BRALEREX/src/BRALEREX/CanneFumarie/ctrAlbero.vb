@@ -199,7 +199,7 @@ Public Class ctrAlbero
         nProgetto.Nodes.Add(nParCal)
 
         Select Case ilProgettoCanna.TipoDiProgetto
-            Case ProgettoCannaFumaria.E_TIPO_PROGETTO.GENERATORE_SINGOLO
+            Case ProgettoCannaFumaria.E_TIPO_PROGETTO.E_CAMINO_SEMPLICE
                 ' The single-generator layout needs at least one generator. With none, this
                 ' branch's statements fail, and only the project and parameters nodes remain.
                 Dim canna = ilProgettoCanna.Generatori(0)

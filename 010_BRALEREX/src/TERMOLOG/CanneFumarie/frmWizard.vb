@@ -53,7 +53,7 @@ Public Class frmWizard
 
         txtComune.setFont()
 
-        cmbTipoDiProgetto.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_PROGETTO.PROGETTO_GENERICO))
+        cmbTipoDiProgetto.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_PROGETTO.E_CAMINO_SEMPLICE))
 
         cmbTipoDiProgetto.SelectedIndex = 0
 
