@@ -119,4 +119,40 @@ Public Class CanneFumarieTests
             Assert.True(File.Exists(c.nomeFileFinale))
         End Using
     End Sub
+
+    ' The report (Stampa > Relazione tecnica) from the shipped templates, copied into the user's Templates folder as the
+    ' README's start steps do: the generator's chapter and the chimney's tables hold the project's figures.
+    <Fact>
+    Public Sub Relazione_dai_modelli_con_generatore_e_camino()
+        Dim combustibili = frmMAIN.FileCombustibili().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(combustibili))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "combustibili"), combustibili, True)
+        Dim modelli = Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Templates()).FullName
+        For Each modello In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates"))
+            File.Copy(modello, Path.Combine(modelli, Path.GetFileName(modello)), True)
+        Next
+        Try
+            Using f = NuovaFinestra()
+                Dim g = Globale.ilProgettoCanna.Generatori(0)
+                g.Combustibile = GeneratoreCanne.E_COMBUSTIBILE.METANO
+                g.mw_max = 0.012 : g.Tw_max = 140 : g.sCO2_max = 8 : g.kf = 2
+                g.CanaleFumo.diametroIdraulicoInterno = 130 : g.CanaleFumo.diametroIdraulicoEsterno = 140 : g.CanaleFumo.L = 1 : g.CanaleFumo.H = 1 : g.CanaleFumo.r = 1 : g.CanaleFumo.Rt = 0.1
+                g.CaminoFumo.diametroIdraulicoInterno = 160 : g.CaminoFumo.diametroIdraulicoEsterno = 170 : g.CaminoFumo.L = 10 : g.CaminoFumo.H = 10 : g.CaminoFumo.r = 1 : g.CaminoFumo.Rt = 0.1
+                Dim r = CType(Chiama(f, "calcolaCamino"), List(Of cl_calcola_risultati))
+                Chiama(f, "compila_Relazione", r)
+                Using tx As New TXTextControl.TextControl
+                    tx.CreateControl()
+                    tx.Load(Directory.GetFiles(f.FolderTemp, "Relazione di calcolo_*.doc").Single(), TXTextControl.StreamType.MSWord)
+                    ' the generator's chapter, the chimney's data (10 m high; the flue pipe is 1 m) and its results (mean velocity)
+                    Assert.Contains("Combustibile: Metano", tx.Text)
+                    Assert.Contains("mw: " & Format(0.012, "0.000000"), tx.Text)
+                    Assert.Contains("Tw: 140", tx.Text)
+                    Assert.Contains("H" & vbTab & "10", tx.Text)
+                    Assert.Contains("wm" & vbTab & vbTab & Format(r(1).wm, "0.00"), tx.Text)
+                End Using
+            End Using
+        Finally
+            File.Delete(combustibili)
+        End Try
+    End Sub
 End Class
