@@ -58,7 +58,7 @@ Public Class P03
 
     Private Sub inizializzaControlli()
         P03_Modello01.DropDownWidth = 300
-        ' Only the generator panel is visible at start.
+        ' Only the generator panel is visible at start (Mostra shows the plant's panels with the first generator).
         Me.expCaratteristicheImp.Visible = False
         Me.expDestinazioneLocaliRisc.Visible = False
     End Sub
@@ -160,6 +160,10 @@ Public Class P03
         On Error Resume Next
 
         If IsNothing(dati) Then dati = New Dictionary(Of String, String)
+        ' The plant's characteristics (kind, date, expansion vessel, services, heated rooms) go with the first generator,
+        ' the record the groups read them from.
+        Me.expCaratteristicheImp.Visible = (indice = 0)
+        Me.expDestinazioneLocaliRisc.Visible = (indice = 0)
 
         'MOSTRA "PAGINA 3 - CARATT GENERALI IMPIANTO/GRUPPO TERMICO"
         If dati.ContainsKey("P03_selTipo") Then P03_selTipo.SelectedIndex = CInt(dati.Item("P03_selTipo")) - 1 Else P03_selTipo.SelectedIndex = 0

@@ -468,8 +468,26 @@ Partial Public Class P04
             Me.P04_QScaricoVera.BackColor = Color.White
         End If
     End Sub
+    ' The group names its generators among the dossier's generators (P03), ticked in a list and kept by number
+    ' (e.g. "1,2"): the group's power, pressure and vessel are then taken from them.
     Private Sub P04_Rif_Gen_Click(sender As Object, e As EventArgs) Handles P04_Rif_Gen.Click
-
+        Dim generatori = If(paginemultiple.ContainsKey("P03.html"), paginemultiple("P03.html"), New List(Of Dictionary(Of String, String)))
+        Dim scelti = P04_Rif_Gen.Text.Split(","c)
+        Using f As New Form With {.Text = "Rif. al generatore n°", .ClientSize = New Size(380, 240), .StartPosition = FormStartPosition.CenterParent}
+            Dim lista As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
+            Dim ok As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom, .Height = 30}
+            For i As Integer = 0 To generatori.Count - 1
+                Dim g = generatori(i), valore = Function(k As String) If(g.ContainsKey(k), g(k), "")
+                lista.Items.Add((i + 1) & ": " & Trim(valore("P03_Costruttore01") & " " & valore("P03_Modello01")) & " " & valore("P03_PotUtile01") & " kW", scelti.Contains(CStr(i + 1)))
+            Next
+            f.Controls.Add(lista)
+            f.Controls.Add(ok)
+            f.AcceptButton = ok
+            If f.ShowDialog(Me) <> DialogResult.OK Then Return
+            P04_Rif_Gen.Text = String.Join(",", lista.CheckedIndices.Cast(Of Integer)().Select(Function(i) CStr(i + 1)))
+        End Using
+        dati = Registra()
+        recuperaDatiGeneratori()
     End Sub
 
     Private Sub CheckBox1_CheckedChanged_1(sender As Object, e As EventArgs) Handles chkValvolaScaricoPresente.CheckedChanged

@@ -92,7 +92,7 @@ Public Class frmDimTubo
                 P04_dDveroT.Value = dati("P04_buf_dDveroTS")
                 ' This replaces the buffered power with the global power. The buffered value stays
                 ' only if this lookup fails.
-                P04_dQT.Value = dati("P04_VC_PotGlob")
+                P04_dQT.Value = Val(dati("P04_VC_PotGlob"))
                 TS_Calcola()
 
             Case "carico"
@@ -101,7 +101,7 @@ Public Class frmDimTubo
                 P04_dQT.Value = dati("P04_buf_dQTCarico")
                 P04_dDveroT.Value = dati("P04_buf_dDveroTCarico")
                 P04_dDminT.Value = dati("P04_buf_dDminTCarico")
-                P04_dQT.Value = dati("P04_VC_PotGlob")
+                P04_dQT.Value = Val(dati("P04_VC_PotGlob"))
                 TCarico_Calcola()
             Case "sfogo"
         End Select

@@ -73,7 +73,7 @@ Public Class frmDimValvolaScarico
         P04_QScaricoVera.Value = dati("P04_buf_QScaricoVera")
         P04_MarcaValvScarT.Value = dati("P04_buf_MarcaValvScarT")
         P04_ModelloValvScarT.Value = dati("P04_buf_ModelloValvScarT")
-        P04_dQScarico.Value = dati("P04_VC_PotGlob")
+        P04_dQScarico.Value = Val(dati("P04_VC_PotGlob"))
 
         Scarico_Calcola()
     End Sub

@@ -73,6 +73,12 @@ Public Class frmMAIN
         ' A person saved from a page goes into the suggestions and the people's list.
         AddHandler p01.RefreshAnagrafica, Sub() AggiornaAnagrafiche()
         AddHandler p02.RefreshAnagrafica, Sub() AggiornaAnagrafiche()
+        ' The groups name their generators by number: they read the generators' pages as they stand when their tab is chosen.
+        AddHandler tabPagine.SelectedIndexChanged, Sub()
+                                                       If tabPagine.SelectedTab Is Nothing OrElse Not tabPagine.SelectedTab.Contains(p04) Then Return
+                                                       Registra()
+                                                       GeneratoriAiGruppi()
+                                                   End Sub
         Controls.Add(tabPagine)
         Controls.Add(pannello)
         Controls.Add(menu)
@@ -260,12 +266,18 @@ Public Class frmMAIN
         Return JsonConvert.SerializeObject(l(indici(tipo)))
     End Function
 
+    Private Sub GeneratoriAiGruppi()
+        p04.paginemultiple("P03.html") = genCaleGruppi_PerStampa.Leggi(inail, "P03")
+    End Sub
+
     ''' <summary>Shows the dossier's pages as its database holds them.</summary>
     Public Sub Mostra()
         p01.new_load(inail.ReadTable("P01")) : p01.Mostra()
         p02.new_load(inail.ReadTable("P02")) : p02.Mostra()
         p03.new_load(Elemento("P03")) : p03.Mostra(indici("P03"))
-        p04.new_load(Elemento("P04"), "", "") : p04.Mostra()
+        p04.new_load(Elemento("P04"), "", "")
+        GeneratoriAiGruppi()
+        p04.Mostra()
         p05.new_load(Elemento("P05")) : p05.Mostra()
         p06.new_load(inail.ReadTable("P06")) : p06.Mostra()
         p07.new_load(inail.ReadTable("P07")) : p07.Mostra()

@@ -23,6 +23,17 @@ Public Class INAILFinestraTests
         Assert.Equal("1000", dati("P04_Cont_Acqua"))
     End Sub
 
+    ' The valve window reads the group's power as the page stores it ("150.00", culture-free): 150 kW give a minimum
+    ' discharge of 150 / 0.029 = 5172.414 l/h (it read 15000 kW under the Italian culture).
+    <Fact>
+    Public Sub ValvolaScaricoDallaPotenzaDelGruppo()
+        Using f As New frmDimValvolaScarico(New Dictionary(Of String, String) From {{"P04_VC_PotGlob", "150.00"}})
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(150 / 0.029, CDbl(Campo(Of RensaTra.Controlli.LogicalTextBox)(f, "P04_QminScarico").Value), 2)
+        End Using
+    End Sub
+
     Private Shared Function Campo(Of T)(f As Form, nome As String) As T
         Return CType(f.GetType().GetProperty(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), T)
     End Function

@@ -84,6 +84,35 @@ Public Class INAILTests
         Chiudi(f)
     End Sub
 
+    ' A group names its generators in the list its box opens (the generators as their tab left them): two generators of
+    ' 95 and 55 kW with a closed vessel give the group 150 kW and the closed vessel.
+    <Fact>
+    Public Sub GruppoPrendeLaPotenzaDeiSuoiGeneratori()
+        Dim f = NuovaPratica()
+        Dim pagine = f.Controls.OfType(Of TabControl)().Single()
+        Dim generatori = pagine.TabPages(2)
+        Ctl(Of ComboBox)(generatori, "P03_selVaso").SelectedIndex = 1
+        Ctl(Of RensaTra.Controlli.LogicalTextBoxEx)(generatori, "P03_PotUtile01").Value = 95
+        generatori.Controls.OfType(Of ToolStrip)().Single().Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Aggiungi").PerformClick()
+        Ctl(Of RensaTra.Controlli.LogicalTextBoxEx)(generatori, "P03_PotUtile01").Value = 55
+        pagine.SelectedIndex = 3
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                       Dim lista = d.Controls.OfType(Of CheckedListBox)().Single()
+                                       For i = 0 To lista.Items.Count - 1 : lista.SetItemChecked(i, True) : Next
+                                       CType(d.AcceptButton, Button).PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl(Of Control)(pagine.TabPages(3), "P04_Rif_Gen"), {EventArgs.Empty})
+        End Using
+        Assert.Equal("1,2", Ctl(Of Control)(f, "P04_Rif_Gen").Text)
+        Assert.Equal(150.0, CDbl(Ctl(Of RensaTra.Controlli.LogicalTextBox)(f, "P04_VC_PotGlob").Value), 2)
+        Assert.Equal(1, Ctl(Of ComboBox)(f, "P04_selVaso").SelectedIndex)
+        Chiudi(f)
+    End Sub
+
     ' The open expansion vessel: 1000 l of water at 100 °C expand by 4.21 %, so the vessel takes 42.1 l;
     ' OK writes the chosen capacity and the water content back to the page's data.
     <Fact>
