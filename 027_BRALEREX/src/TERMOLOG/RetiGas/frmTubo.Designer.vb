@@ -373,7 +373,7 @@ Partial Class frmTubo
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.White
         Me.CancelButton = Me.btnAnnulla
-        Me.ClientSize = New System.Drawing.Size(490, 511)
+        Me.ClientSize = New System.Drawing.Size(490, 545)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.Label3)

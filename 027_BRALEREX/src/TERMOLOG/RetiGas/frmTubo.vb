@@ -83,8 +83,9 @@ Public Class frmTubo : Inherits LogicalForm
         txtTipoPosa.Text = _tubo.tipoPosa
         ' This re-selects the stored diameters over the defaults set by riempicombodia. The text
         ' must match the "DN - materiale" format used when the items are added.
-        cmbDiamMax.Text = _tubo.d_max.DN.ToString & " - " & _tubo.d_max.materiale
-        cmbDiamMin.Text = _tubo.d_min.DN.ToString & " - " & _tubo.d_min.materiale
+        ' A pipe not sized yet has no stored diameters: it keeps those defaults.
+        If _tubo.d_max IsNot Nothing Then cmbDiamMax.Text = _tubo.d_max.DN.ToString & " - " & _tubo.d_max.materiale
+        If _tubo.d_min IsNot Nothing Then cmbDiamMin.Text = _tubo.d_min.DN.ToString & " - " & _tubo.d_min.materiale
     End Sub
     Public Sub New(ByVal tubo As tTubo)
         inizializzato = False
