@@ -214,6 +214,11 @@ Partial Public Class frmMAIN
 
         Dim o As ProgettoPDC.clPDC = ilProgetto
         o = Nothing
+
+        ' The new project's report database: the shipped empty one, updated, in the temporary folder (File_DB), where
+        ' the structures wizard, the municipality and the calculation read and write the project's elements.
+        IO.File.Copy(Programma.Nome_dbRelazioneVuota, IO.Path.Combine(folderTemp, "relazione.rel"), True)
+        AggiornaDB.AggiornaRelazioneSDF(Programma.Nome_dbRelazioneCorrente(folderTemp), False)
     End Sub
 
     'questa funzione chiude il progetto corrente passando in rivista quanto possibile

@@ -185,6 +185,43 @@ Public Class PDCTests
         Next
     End Sub
 
+    ' A new project (frmMAIN's IO_Nuovo) gets its report database from the installed empty one, brought up to date, so
+    ' the structures wizard's load takes the archive's materials into it; a room with a wall in the envelope grid, its
+    ' area, L and H typed under the grid's own headers, is saved by Registra under the room's name with the typed sizes.
+    <Fact>
+    Public Sub NuovoProgettoSalvaLaGrigliaDellInvolucro()
+        For Each db In {TERMOLOG.Strumenti.Programma.Nome_db(), TERMOLOG.Strumenti.Programma.Nome_dbRelazioneVuota()}
+            db = db.Replace("\"c, IO.Path.DirectorySeparatorChar)
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+            IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", If(db.EndsWith("relazione.sdf"), "relazione.sdf", "ArchivioGenerale.sdf")), db, True)
+        Next
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "pdc_" & Guid.NewGuid().ToString("N"))).FullName
+        Using m As New frmMAIN
+            GetType(frmMAIN).GetMethod("IO_Nuovo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m, {True})
+        End Using
+        Assert.True(TERMOLOG.Archivi.Elementi.clCollezioneMateriali.AggiornaRelazioneConMateriali(True, TERMOLOG.Archivi.ClGlobal.folderTemp, False, 0) > 0, "no materials in the report database")
+        Dim struttura As New clStruttura With {.nome = "Muratura", .iddb = 1, .precalcolata = True, .U = 0.8, .verso = "Esterno", .tipo = "Parete"}
+        frmMAIN.ilProgetto.strutture.Add(struttura)
+        frmMAIN.ilProgetto.dispersioni.Add(New clDispersione With {.locale = "Soggiorno", .nome = "Muratura", .tipo = "Parete", .guidStruttura = struttura.guid, .iddb = 1, .precalcolata = True, .verso = "Esterno", .U = 0.8, .orienta = "S", .beta = 90})
+        Using f As New Form With {.Width = 1400, .Height = 700}
+            Dim griglia As New ctrDispersioniGriglia With {.Dock = DockStyle.Fill}
+            f.Controls.Add(griglia)
+            f.Show()
+            griglia.New_Load()
+            Dim foglio = DirectCast(griglia.Controls.Find("foglio", True).Single(), Syncfusion.Windows.Forms.Grid.GridControl)
+            Dim colonna = Function(testa As String) Enumerable.Range(1, foglio.ColCount).First(Function(c) foglio(0, c).Text = testa)
+            foglio(2, colonna("A [m²]")).Text = "12,5"
+            foglio(2, colonna("L [m]")).Text = "5"
+            foglio(2, colonna("H [m]")).Text = "2,5"
+            griglia.Registra()
+        End Using
+        Dim d = Assert.Single(frmMAIN.ilProgetto.dispersioni)
+        Assert.Equal("Soggiorno", d.locale)
+        Assert.Equal(12.5F, d.sup)
+        Assert.Equal(5.0F, d.L)
+        Assert.Equal(2.5F, d.H1)
+    End Sub
+
     ' The photo documentation's add button is shown by its symbol alone; the code gives it the tooltip header AGGIUNGI,
     ' which the button shows in the glyph's place (it drew an empty grey box).
     <Fact>
