@@ -1,5 +1,5 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridFormulaEngine: computes the formula cells ("=A1*B1", numbers, cell
-' references, + - * / ^ and brackets) of a grid model; a cell's FormattedText then gives the result.
+' references, + - * / ^, brackets and SUM(A1:B3)) of a grid model; a cell's FormattedText then gives the result.
 Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridFormulaEngine
         Public Shared Property ParseDecimalSeparator As Char = "."c
@@ -16,19 +16,24 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Sub RecalculateRange(range As GridRangeInfo)
             For r = Math.Max(1, range.Top) To Math.Min(range.Bottom, model.RowCount)
                 For c = Math.Max(1, range.Left) To Math.Min(range.Right, model.ColCount)
-                    Dim cella = model(r, c)
-                    If cella.Text IsNot Nothing AndAlso cella.Text.StartsWith("=") Then
-                        Try
-                            cella.ValoreFormula = Calcola(cella.Text.Substring(1)).ToString()
-                        Catch ex As Exception
-                            cella.ValoreFormula = "#ERR"
-                        End Try
-                    Else
-                        cella.ValoreFormula = Nothing
-                    End If
+                    Calcola(model(r, c))
                 Next
             Next
         End Sub
+
+        ' Computes one cell: its formula's value as text, kept for FormattedText (Nothing when the cell holds no formula).
+        Friend Function Calcola(cella As GridStyleInfo) As String
+            If cella.Text IsNot Nothing AndAlso cella.Text.StartsWith("=") Then
+                Try
+                    cella.ValoreFormula = Calcola(cella.Text.Substring(1)).ToString()
+                Catch ex As Exception
+                    cella.ValoreFormula = "#ERR"
+                End Try
+            Else
+                cella.ValoreFormula = Nothing
+            End If
+            Return cella.ValoreFormula
+        End Function
 
         ' The same, as part 012 calls it (the model is the engine's own).
         Public Sub RecalculateRange(range As GridRangeInfo, model As GridModel, ancheCelleDipendenti As Boolean, forza As Boolean)
@@ -82,26 +87,51 @@ Namespace Syncfusion.Windows.Forms.Grid
                 pos += 1
                 Return v
             End If
+            If testo.Substring(pos).StartsWith("SUM(") Then
+                pos += 4
+                Dim da = Riferimento()
+                If pos >= testo.Length OrElse testo(pos) <> ":"c Then Throw New FormatException(testo)
+                pos += 1
+                Dim a = Riferimento()
+                If pos >= testo.Length OrElse testo(pos) <> ")"c Then Throw New FormatException(testo)
+                pos += 1
+                Dim somma As Double = 0
+                For r = Math.Min(da.Item1, a.Item1) To Math.Max(da.Item1, a.Item1)
+                    For c = Math.Min(da.Item2, a.Item2) To Math.Max(da.Item2, a.Item2)
+                        somma += ValoreCella(r, c)
+                    Next
+                Next
+                Return somma
+            End If
             If Char.IsLetter(ch) Then
-                Dim col = 0
-                While pos < testo.Length AndAlso Char.IsLetter(testo(pos))
-                    col = col * 26 + (AscW(testo(pos)) - AscW("A"c) + 1) : pos += 1
-                End While
-                Dim inizio = pos
-                While pos < testo.Length AndAlso Char.IsDigit(testo(pos))
-                    pos += 1
-                End While
-                Dim riga = Integer.Parse(testo.Substring(inizio, pos - inizio))
-                Dim cella = model(riga, col)
-                Dim t = If(cella.ValoreFormula, cella.Text)
-                If String.IsNullOrEmpty(t) Then Return 0
-                Return Double.Parse(t.Replace(ParseDecimalSeparator, "."c), Globalization.CultureInfo.InvariantCulture)
+                Dim rc = Riferimento()
+                Return ValoreCella(rc.Item1, rc.Item2)
             End If
             Dim s = pos
             While pos < testo.Length AndAlso (Char.IsDigit(testo(pos)) OrElse testo(pos) = ParseDecimalSeparator OrElse testo(pos) = "."c)
                 pos += 1
             End While
             Return Double.Parse(testo.Substring(s, pos - s).Replace(ParseDecimalSeparator, "."c), Globalization.CultureInfo.InvariantCulture)
+        End Function
+
+        ' A cell reference ("B3"): its row and column.
+        Private Function Riferimento() As Tuple(Of Integer, Integer)
+            Dim col = 0
+            While pos < testo.Length AndAlso Char.IsLetter(testo(pos))
+                col = col * 26 + (AscW(testo(pos)) - AscW("A"c) + 1) : pos += 1
+            End While
+            Dim inizio = pos
+            While pos < testo.Length AndAlso Char.IsDigit(testo(pos))
+                pos += 1
+            End While
+            Return Tuple.Create(Integer.Parse(testo.Substring(inizio, pos - inizio)), col)
+        End Function
+
+        Private Function ValoreCella(riga As Integer, col As Integer) As Double
+            Dim cella = model(riga, col)
+            Dim t = If(cella.ValoreFormula, cella.Text)
+            If String.IsNullOrEmpty(t) Then Return 0
+            Return Double.Parse(t.Replace(ParseDecimalSeparator, "."c), Globalization.CultureInfo.InvariantCulture)
         End Function
     End Class
 End Namespace
