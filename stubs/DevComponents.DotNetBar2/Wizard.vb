@@ -64,15 +64,10 @@ Namespace DevComponents.DotNetBar
             Controls.Add(_body)
             Controls.Add(_footer)
             Controls.Add(_header)
-            AddHandler _back.Click, Sub()
-                                        Dim c As New System.ComponentModel.CancelEventArgs()
-                                        If _selected IsNot Nothing Then _selected.RaiseBackButtonClick(c)
-                                        If Not c.Cancel Then RaiseEvent BackButtonClick(Me, c)
-                                        If Not c.Cancel Then Move(-1, eWizardPageChangeSource.BackButton)
-                                    End Sub
-            AddHandler _next.Click, Sub() Avanti(eWizardPageChangeSource.NextButton)
-            AddHandler _finish.Click, Sub() RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
-            AddHandler _cancel.Click, Sub() RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
+            AddHandler _back.Click, Sub() NavigateBack()
+            AddHandler _next.Click, Sub() NavigateNext()
+            AddHandler _finish.Click, Sub() NavigateFinish()
+            AddHandler _cancel.Click, Sub() NavigateCancel()
             AddHandler _help.Click, Sub()
                                         Dim c As New System.ComponentModel.CancelEventArgs()
                                         If _selected IsNot Nothing Then _selected.RaiseHelpButtonClick(c)
@@ -100,25 +95,26 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        ' As a click on Next: the page and the wizard hear NextButtonClick (which may cancel) before the move.
+        ' As a click on Next (also with the footer hidden): the page and the wizard hear NextButtonClick (which may cancel)
+        ' before the move, which reports the Next button as its source.
         Public Sub NavigateNext()
-            Avanti(eWizardPageChangeSource.Code)
-        End Sub
-
-        Private Sub Avanti(source As eWizardPageChangeSource)
             Dim c As New System.ComponentModel.CancelEventArgs()
             If _selected IsNot Nothing Then _selected.OnNextButtonClick(c)
             If Not c.Cancel Then RaiseEvent NextButtonClick(Me, c)
-            If Not c.Cancel Then Move(1, source)
+            If Not c.Cancel Then Move(1, eWizardPageChangeSource.NextButton)
         End Sub
 
-        ' As a click on Finish.
+        ' As a click on Finish (also with the footer hidden).
         Public Sub NavigateFinish()
-            _finish.PerformClick()
+            RaiseEvent FinishButtonClick(Me, New System.ComponentModel.CancelEventArgs())
         End Sub
 
+        ' As a click on Back (also with the footer hidden).
         Public Sub NavigateBack()
-            Move(-1, eWizardPageChangeSource.Code)
+            Dim c As New System.ComponentModel.CancelEventArgs()
+            If _selected IsNot Nothing Then _selected.RaiseBackButtonClick(c)
+            If Not c.Cancel Then RaiseEvent BackButtonClick(Me, c)
+            If Not c.Cancel Then Move(-1, eWizardPageChangeSource.BackButton)
         End Sub
 
         Private Sub Move(delta As Integer, source As eWizardPageChangeSource)
@@ -246,9 +242,9 @@ Namespace DevComponents.DotNetBar
                 Next
             End Set
         End Property
-        ' As a click on Cancel.
+        ' As a click on Cancel (also with the footer hidden).
         Public Sub NavigateCancel()
-            _cancel.PerformClick()
+            RaiseEvent CancelButtonClick(Me, New System.ComponentModel.CancelEventArgs())
         End Sub
     End Class
 End Namespace
