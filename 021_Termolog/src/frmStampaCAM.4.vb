@@ -259,7 +259,7 @@ Partial Public Class frmStampaCAM
             Dim Filtro As String = ""
             Filtro = My.Resources.Resources.Documento_compatibile_con_Word1
             ' Only .doc files are offered. A cancelled dialog leaves the list unchanged.
-            .Filter = Filtro & "(*.doc)|*.doc"
+            .Filter = Filtro
         End With
 
         If openFiledlg.ShowDialog = Windows.Forms.DialogResult.OK Then
