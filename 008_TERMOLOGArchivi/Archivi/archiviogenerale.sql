@@ -1064,3 +1064,67 @@ CREATE TABLE [Caloriferi] (
   [CodiceRipartitore] nvarchar(255),
   [Tipo10200] int
 );
+
+-- Plant pipes, manifolds, bends, tees and taps: the tables that 008's clTubo, clCollettore, clCurva, clT and clRubinetto
+-- (readDataFromRecord, writeOnDB) and their collections name, which the plant program's panels and archive list and pick
+-- from; a few rows each (the bends', tees' and taps' Csi as the archive update's, Metodo 0 the direct method).
+CREATE TABLE [TubiIdro] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Tipo] nvarchar(255), [diametro] nvarchar(255), [fiExt] float, [fiInt] float, [peso] float, [costo] float,
+  [materiale] nvarchar(255), [Preferito] bit, [dataModifica] datetime, [Marca] nvarchar(255), [Modello] nvarchar(255),
+  [note] nvarchar(255), [immagine] nvarchar(255), [guid] nvarchar(255), [Autore] nvarchar(255), [Codice] nvarchar(255),
+  [Protetto] bit, [Visibile] bit, [Bloccato] bit, [Programma] nvarchar(255), [RicavatoDa] nvarchar(255),
+  [Percorso] nvarchar(255), [Cloud] bit, [Capitolato] nvarchar(255)
+);
+INSERT INTO [TubiIdro] ([Tipo],[diametro],[fiExt],[fiInt],[peso],[materiale],[Marca],[Modello],[Codice],[Visibile]) VALUES ('Rame','14x1',14,12,0.363,'Rame','Generico','Rame 14x1','CU14',1);
+INSERT INTO [TubiIdro] ([Tipo],[diametro],[fiExt],[fiInt],[peso],[materiale],[Marca],[Modello],[Codice],[Visibile]) VALUES ('Rame','16x1',16,14,0.419,'Rame','Generico','Rame 16x1','CU16',1);
+INSERT INTO [TubiIdro] ([Tipo],[diametro],[fiExt],[fiInt],[peso],[materiale],[Marca],[Modello],[Codice],[Visibile]) VALUES ('Rame','18x1',18,16,0.475,'Rame','Generico','Rame 18x1','CU18',1);
+INSERT INTO [TubiIdro] ([Tipo],[diametro],[fiExt],[fiInt],[peso],[materiale],[Marca],[Modello],[Codice],[Visibile]) VALUES ('Rame','22x1',22,20,0.587,'Rame','Generico','Rame 22x1','CU22',1);
+INSERT INTO [TubiIdro] ([Tipo],[diametro],[fiExt],[fiInt],[peso],[materiale],[Marca],[Modello],[Codice],[Visibile]) VALUES ('Acciaio','1/2"',21.3,16.1,1.22,'Acciaio','Generico','Acciaio 1/2"','AC12',1);
+INSERT INTO [TubiIdro] ([Tipo],[diametro],[fiExt],[fiInt],[peso],[materiale],[Marca],[Modello],[Codice],[Visibile]) VALUES ('Acciaio','3/4"',26.9,21.7,1.58,'Acciaio','Generico','Acciaio 3/4"','AC34',1);
+CREATE TABLE [Collettori] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Marca] nvarchar(255), [Codice] nvarchar(255), [Derivazioni] int, [Diametro] nvarchar(255), [Descrizione] nvarchar(255),
+  [Perdita] float, [Materiale] nvarchar(255), [Preferito] bit, [dataModifica] datetime, [note] nvarchar(255),
+  [guid] nvarchar(255), [immagine] nvarchar(255), [costo] float, [kv001] float, [Altezza] float, [Larghezza] float,
+  [Profondita] float, [Interasse] float, [Fint] float, [Csi] float, [Modello] nvarchar(255), [Autore] nvarchar(255),
+  [Protetto] bit, [Visibile] bit, [Bloccato] bit, [Programma] nvarchar(255), [RicavatoDa] nvarchar(255),
+  [Percorso] nvarchar(255), [Cloud] bit, [Capitolato] nvarchar(255), [kv001_ritorno] float,
+  [DiametroDerivazioni] nvarchar(255), [CsiRitorno] float, [Metodo] int
+);
+INSERT INTO [Collettori] ([Marca],[Modello],[Codice],[Descrizione],[Derivazioni],[Diametro],[DiametroDerivazioni],[Materiale],[Fint],[Interasse],[Altezza],[Larghezza],[Profondita],[Csi],[CsiRitorno],[Metodo],[Visibile]) VALUES ('Generico','Collettore 3/4" 4 vie','COL4','Collettore complanare 4+4 vie',4,'3/4"','16 mm','Ottone',20,50,300,250,80,1.5,1.5,0,1);
+INSERT INTO [Collettori] ([Marca],[Modello],[Codice],[Descrizione],[Derivazioni],[Diametro],[DiametroDerivazioni],[Materiale],[Fint],[Interasse],[Altezza],[Larghezza],[Profondita],[Csi],[CsiRitorno],[Metodo],[Visibile]) VALUES ('Generico','Collettore 3/4" 6 vie','COL6','Collettore complanare 6+6 vie',6,'3/4"','16 mm','Ottone',20,50,300,350,80,1.5,1.5,0,1);
+INSERT INTO [Collettori] ([Marca],[Modello],[Codice],[Descrizione],[Derivazioni],[Diametro],[DiametroDerivazioni],[Materiale],[Fint],[Interasse],[Altezza],[Larghezza],[Profondita],[Csi],[CsiRitorno],[Metodo],[Visibile]) VALUES ('Generico','Collettore 1" 8 vie','COL8','Collettore complanare 8+8 vie',8,'1"','16 mm','Ottone',26,50,300,450,80,1.5,1.5,0,1);
+CREATE TABLE [Curve] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Descrizione] nvarchar(255), [Marca] nvarchar(255), [Modello] nvarchar(255), [Diametro] float, [Materiale] nvarchar(255),
+  [Costo] float, [TipoCurva] int, [Preferito] bit, [dataModifica] datetime, [note] nvarchar(255), [immagine] nvarchar(255),
+  [guid] nvarchar(255), [kv001] float, [Csi] float, [Autore] nvarchar(255), [Codice] nvarchar(255), [Protetto] bit,
+  [Visibile] bit, [Bloccato] bit, [Programma] nvarchar(255), [RicavatoDa] nvarchar(255), [Percorso] nvarchar(255),
+  [Cloud] bit, [Capitolato] nvarchar(255), [Metodo] int, [DiametroCommerciale] nvarchar(255)
+);
+INSERT INTO [Curve] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoCurva],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Curva stretta a 90° 16 mm','Curva stretta a 90°',16,'Rame',5,2,'CRV90-16','16 mm',0,1);
+INSERT INTO [Curve] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoCurva],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Curva stretta a 90° 20 mm','Curva stretta a 90°',20,'Rame',5,1.5,'CRV90-20','20 mm',0,1);
+INSERT INTO [Curve] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoCurva],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Curva normale a 90° 16 mm','Curva normale a 90°',16,'Rame',1,1.5,'CRVN90-16','16 mm',0,1);
+INSERT INTO [Curve] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoCurva],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Curva normale a 90° 20 mm','Curva normale a 90°',20,'Rame',1,1,'CRVN90-20','20 mm',0,1);
+CREATE TABLE [T] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Descrizione] nvarchar(255), [Marca] nvarchar(255), [Modello] nvarchar(255), [Diametro] float, [Materiale] nvarchar(255),
+  [Costo] float, [Preferito] bit, [dataModifica] datetime, [note] nvarchar(255), [immagine] nvarchar(255),
+  [guid] nvarchar(255), [kv001] float, [Csi] float, [Autore] nvarchar(255), [Codice] nvarchar(255), [Protetto] bit,
+  [Visibile] bit, [Bloccato] bit, [Programma] nvarchar(255), [RicavatoDa] nvarchar(255), [Percorso] nvarchar(255),
+  [Cloud] bit, [Capitolato] nvarchar(255), [Metodo] int, [DiametroCommerciale] nvarchar(255)
+);
+INSERT INTO [T] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','T a squadra 16 mm','Diramazione semplice con T a squadra',16,'Rame',1,'Tssq-16','16 mm',0,1);
+INSERT INTO [T] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','T a squadra 20 mm','Diramazione semplice con T a squadra',20,'Rame',1,'Tssq-20','20 mm',0,1);
+CREATE TABLE [Rubinetti] (
+  [id] INTEGER PRIMARY KEY AUTOINCREMENT,
+  [Descrizione] nvarchar(255), [Marca] nvarchar(255), [Modello] nvarchar(255), [Diametro] float, [Materiale] nvarchar(255),
+  [Costo] float, [TipoRubinetto] int, [Preferito] bit, [dataModifica] datetime, [guid] nvarchar(255), [note] nvarchar(255),
+  [immagine] nvarchar(255), [kv001] float, [Csi] float, [Autore] nvarchar(255), [Codice] nvarchar(255), [Protetto] bit,
+  [Visibile] bit, [Bloccato] bit, [Programma] nvarchar(255), [RicavatoDa] nvarchar(255), [Percorso] nvarchar(255),
+  [Cloud] bit, [Capitolato] nvarchar(255), [Metodo] int, [DiametroCommerciale] nvarchar(255)
+);
+INSERT INTO [Rubinetti] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoRubinetto],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Valvola diritta 16 mm','Valvola di intercettazione diritta',16,'Rame',1,10,'RD-16','16 mm',0,1);
+INSERT INTO [Rubinetti] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoRubinetto],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Valvola diritta 20 mm','Valvola di intercettazione diritta',20,'Rame',1,8,'RD-20','20 mm',0,1);
+INSERT INTO [Rubinetti] ([Marca],[Modello],[Descrizione],[Diametro],[Materiale],[TipoRubinetto],[Csi],[Codice],[DiametroCommerciale],[Metodo],[Visibile]) VALUES ('Generico','Rubinetto a maschio 16 mm','Rubinetto a maschio',16,'Rame',0,2,'RM-16','16 mm',0,1);

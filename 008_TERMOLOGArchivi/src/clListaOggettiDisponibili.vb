@@ -135,7 +135,7 @@ Public Class clListaOggettiDisponibili
             Case clClasseBase.E_TIPO_OGGETTO.PAVIMENTO
             Case clClasseBase.E_TIPO_OGGETTO.PANNELLO, clClasseBase.E_TIPO_OGGETTO.ADDUZIONE
                 Call CaricaPannelliRadianti("ASC")
-            Case clClasseBase.E_TIPO_OGGETTO.COLLETTORE : Call caricaCollettori("ASC")
+            Case clClasseBase.E_TIPO_OGGETTO.COLLETTORE, clClasseBase.E_TIPO_OGGETTO.TERMINALE : Call caricaCollettori("ASC")
             Case clClasseBase.E_TIPO_OGGETTO.RADIATORE : Call caricaRadiatori("ASC")
             Case clClasseBase.E_TIPO_OGGETTO.VENTILCONVETTORI : Call caricaVentilConvettori("ASC")
             Case clClasseBase.E_TIPO_OGGETTO.TUBO : Call CaricaTubi("ASC")

@@ -240,6 +240,103 @@ Public Class ImpiantiCalcoloTests
         End Using
     End Sub
 
+    ' A plant drawn as the user draws it: the generator placed (Centrale), two pipes drawn with the "Tubazione" button (their
+    ' clicks, each ended by the right click), a radiator of the plant's default model (110 W an element at 50 K, n 1.3) at
+    ' the end of each, each in its room. The calculation the Calcola button runs past the licence check gives each radiator
+    ' its room's load at the generator's 10 K drop and the elements of 110 W x (45 K / 50 K)^1.3 = 95.9 W each.
+    <Fact>
+    Public Sub ImpiantoDisegnato_PortateEdElementiDeiRadiatori()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "impd_" & Guid.NewGuid.ToString("N"))).FullName
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim id = New clRadiatore With {.Marca = "Esempio", .Modello = "Alluminio 600", .Qn = 110, .n = 1.3, .a = 60, .c = 8, .d = 10}.writeOnDB(Nothing, False)
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            Dim imp = ig.pImpianto
+            imp.default_id_radiatore = id
+            ig.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.IG_PT_DISEGNA_GENERATORE) ' the Centrale button, then its click
+            ig.Aggiungi_Impianto_Generatore(-5, 0)
+            Dim gen = imp.collOggetti.OfType(Of clGeneratore)().Single()
+            gen.istanzaDisegno.Tf = 70
+            For Each tratto In {New PointF() {New PointF(-5, 0), New PointF(0, 0)}, New PointF() {New PointF(0, 0), New PointF(5, 0)}}
+                GetType(frmMainImpianti).GetMethod("btnImpianto_Tubo_Normale_Click", flags).Invoke(f, {Nothing, EventArgs.Empty})
+                Assert.Equal(TERMOLOG.IG.IG.E_MODO.E_INSERT_TUBO, GetType(TERMOLOG.IG.IG).GetField("p_Modo", flags).GetValue(ig))
+                ig.pListaCLIC = tratto.ToList()
+                GetType(TERMOLOG.IG.IG).GetMethod("D2DImpianto_eMouseUp", flags).Invoke(ig, {Nothing, New Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+            Next
+            Dim carichi = {1000.0F, 600.0F}
+            For i = 0 To 1
+                ig.Aggiungi_Impianto_Radiatore(5 * i, 0)
+                imp.collLocali.Add(New clLocaleImpianti With {.GUID = "L" & i, .NomeLocale = "Locale " & i, .Watt = carichi(i), .TempInterna = 20})
+                imp.collOggetti.OfType(Of clRadiatore)().Last().GUID_Locale = "L" & i
+            Next
+            ig.Aggiorna(True)
+            Assert.Equal(2, imp.collOggetti.OfType(Of clTubo)().Count())
+            Assert.Equal(2, gen.istanzaDisegno.Porte.Count) ' its drawing gives the generator its supply and return
+            ' what CalcoloSenzaRisultati does after the licence check
+            ig.Impianti_EliminaRisultati()
+            ig.Impianti_EliminaTubiNulli()
+            ig.Impianti_AggiornaAreePannelli()
+            imp.RicalcolaCodici()
+            ig.pCalcoliImpianto = New clCalcoliImpianto(imp)
+            ig.pCalcoliImpianto.CreaGeneratoreVirtuale()
+            ig.pCalcoliImpianto.calcolo_CreaAlbero(False)
+            ig.pCalcoliImpianto.EffettuaCalcoloCompleto(imp.Usa442, True, False, False)
+            ig.pCalcoliImpianto.EliminaGeneratoreVirtuale()
+            Dim radiatori = imp.collOggetti.OfType(Of clRadiatore)().ToList()
+            For i = 0 To 1
+                Assert.Equal(carichi(i) / 10 / 1.163, radiatori(i).istanzaCalcolo.Portata, 1)
+                Assert.Equal(CInt(Math.Ceiling(carichi(i) / (110 * 0.9 ^ 1.3))), radiatori(i).numElementi)
+            Next
+            Assert.Equal(1600 / 10 / 1.163, gen.istanzaCalcolo.Portata, 1)
+        End Using
+    End Sub
+
+    ' The properties panels of a pipe, a bend, a tap and a manifold (as the side bar shows them): each lists the models of
+    ' its kind in the shipped archive, and the button beside the list opens the plant window's archive of that kind.
+    <Fact>
+    Public Sub PannelliTuboCurvaRubinettoCollettore_ModelliEArchivio()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim casi = {Tuple.Create(Of clClasseBase, Type, String, frmView.E_VIEW, Integer)(New clTubo With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.TUBO}, GetType(TERMOLOG.IG.ctrTubo), "Button1_Click", frmView.E_VIEW.TUBI, 6),
+                    Tuple.Create(Of clClasseBase, Type, String, frmView.E_VIEW, Integer)(New clCurva With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.CURVA}, GetType(TERMOLOG.IG.ctrCurva), "Button1_Click", frmView.E_VIEW.CURVE, 4),
+                    Tuple.Create(Of clClasseBase, Type, String, frmView.E_VIEW, Integer)(New clRubinetto With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.RUBINETTO}, GetType(TERMOLOG.IG.ctrRubinetto), "Button2_Click", frmView.E_VIEW.RUBINETTI, 3),
+                    Tuple.Create(Of clClasseBase, Type, String, frmView.E_VIEW, Integer)(New clCollettore With {.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.COLLETTORE}, GetType(TERMOLOG.IG.ctrCollettore), "Button1_Click", frmView.E_VIEW.COLLETTORI, 3)}
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            For Each caso In casi
+                caso.Item1.istanzaDisegno.Livello = ig.pEdificio.Livelli(0).Nome
+                ig.pImpianto.collOggetti.Add(caso.Item1)
+                GetType(TERMOLOG.IG.IG).GetMethod("Impianti_MostraProprietà", flags).Invoke(ig, {caso.Item1})
+                Dim pannello = FindAll(ig).Single(Function(c) c.GetType() Is caso.Item2)
+                Dim fine = Date.Now.AddSeconds(20)
+                Do While Not pannello.Enabled AndAlso Date.Now < fine
+                    Application.DoEvents()
+                Loop
+                Assert.Equal(caso.Item5, CType(pannello.Controls.Find("cmbElementoArchivio", True)(0), ComboBox).Items.Count)
+                Dim vista As Object = Nothing
+                Dim t As New Timer With {.Interval = 300}
+                AddHandler t.Tick, Sub()
+                                       Dim v = Application.OpenForms.OfType(Of frmView)().FirstOrDefault()
+                                       If v Is Nothing Then Return
+                                       t.Stop()
+                                       vista = GetType(frmView).GetField("pView", flags).GetValue(v)
+                                       v.Close()
+                                   End Sub
+                t.Start()
+                caso.Item2.GetMethod(caso.Item3, flags).Invoke(pannello, {Nothing, EventArgs.Empty})
+                t.Dispose()
+                Assert.Equal(caso.Item4, vista)
+            Next
+        End Using
+    End Sub
+
     Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x

@@ -215,6 +215,73 @@ Namespace TERMOLOG.IG
                         oggetton.BaseShapes.RemoveAt(1)
                         oggetton.BaseShapes.RemoveAt(1)
 
+                    Case clClasseBase.E_TIPO_OGGETTO.GENERATORE
+                        Dim ch As Single
+                        ch = 0.2 * scala
+                        w = 0.4 * scala
+                        h = 0.3 * scala
+
+                        ' The body hangs below two stubs, supply on the left and return on the
+                        ' right; the supply stub's end falls on the given origin, the rotation pivot.
+                        ox = ox + w / 2
+                        oy = oy + h + ch
+
+                        Dim b2 As New SolidBrush(Color.White)
+                        Dim dppn As New DesignPattern(p, p, p, b2, DesignPattern.GetDefaultBrushSel(), DesignPattern.GetDefaultBrushSel())
+                        po = New List(Of D2DPoint)
+                        po.Add(New D2DPoint(ox - w, oy - h, dp))
+                        po.Add(New D2DPoint(ox + w, oy - h, dp))
+                        po.Add(New D2DPoint(ox + w, oy + h, dp))
+                        po.Add(New D2DPoint(ox - w, oy + h, dp))
+                        p2d = New D2DPolyLine(po, dppn)
+                        p2d.Closed = True
+                        p2d.Sensibile = False
+                        oggetton.BaseShapes.Add(p2d)
+
+                        Dim d3d As New D2DLine(New D2DPoint(ox - w / 2, oy - h, dp), New D2DPoint(ox - w / 2, oy - h - ch, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+                        d3d = New D2DLine(New D2DPoint(ox + w / 2, oy - h, dp), New D2DPoint(ox + w / 2, oy - h - ch, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+
+                        ' the flame: a triangle inside the body
+                        po = New List(Of D2DPoint)
+                        po.Add(New D2DPoint(ox - w / 3, oy + h / 2, dp))
+                        po.Add(New D2DPoint(ox, oy - h / 2, dp))
+                        po.Add(New D2DPoint(ox + w / 3, oy + h / 2, dp))
+                        p2d = New D2DPolyLine(po, dp)
+                        p2d.Closed = True
+                        p2d.Sensibile = False
+                        oggetton.BaseShapes.Add(p2d)
+
+                        DisegnaPallino(oggetton, ox - w / 2, oy - h - ch, dpn, scala)
+                        DisegnaIN(oggetton, ox + w / 2, oy - h - ch, dpn, scala)
+
+                        If p_Rotazione <> 0 Then
+                            For Each Ii As D2DShapeBase In oggetton.BaseShapes()
+                                Dim Rotate As New RotationFromPoint(p_Rotazione, ox - w / 2, oy - h - ch, nmDesigner2DStatus.MULTISELECT, 0)
+                                Ii.ApplyTransformation(Rotate)
+                            Next
+                        End If
+
+                        ' Ports: the supply stub's end (shape 1), then the return stub's end (shape 2).
+                        Porte.Clear()
+                        Dim nk As New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(1), D2DLine).RightPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(1), D2DLine).RightPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(2), D2DLine).RightPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(2), D2DLine).RightPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = Nothing
+
+                        ' The label goes at the centre of the bottom edge.
+                        xt = ox
+                        yt = oy + h
+                        angolo = 0
+
                     ' Nothing is drawn, and Porte, xt, yt and angolo are left as passed. Only Id
                     ' has been set.
                     Case clClasseBase.E_TIPO_OGGETTO.VUOTO

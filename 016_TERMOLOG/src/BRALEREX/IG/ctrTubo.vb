@@ -40,7 +40,8 @@ Public Class ctrTubo
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Runs off the UI thread and only fills the list. The controls are updated in
-        ' RunWorkerCompleted.
+        ' RunWorkerCompleted. The panel is reused for every pipe shown, so the list is emptied first (the load appends).
+        lista.Clear()
         lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.TUBO)
     End Sub
 

@@ -307,7 +307,7 @@ Partial Public Class IG
 
         Dim VentilConvettore1 As New Archivi.clCurva
 
-        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TO_CURVA
+        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.CURVA
         VentilConvettore1.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
         VentilConvettore1.istanzaDisegno.Commento = ""
         VentilConvettore1.istanzaDisegno.x = x
@@ -394,7 +394,7 @@ Partial Public Class IG
 
         Dim VentilConvettore1 As New Archivi.clRubinetto
 
-        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TO_RUBINETTO
+        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.RUBINETTO
         VentilConvettore1.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
         VentilConvettore1.istanzaDisegno.Commento = ""
         VentilConvettore1.istanzaDisegno.x = x

@@ -1,8 +1,8 @@
 Namespace TERMOLOG.IG
-    ''' <summary>The plant kind a plant panel names when it asks for an archive element of no particular plant.</summary>
+    ''' <summary>The archive the manifold panel opens (the plant window's frmView.E_VIEW: 2 the manifolds).</summary>
     Public Class clImpBase
         Public Enum E_TIPO_IMPIANTO
-            nessuno = 0
+            nessuno = 2
         End Enum
     End Class
 End Namespace

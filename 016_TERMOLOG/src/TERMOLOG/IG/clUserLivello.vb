@@ -1,8 +1,8 @@
 Namespace TERMOLOG.IG
-    ''' <summary>The level of the archive a plant panel opens (the maker's catalogue).</summary>
+    ''' <summary>The archive the pipe panel opens (the plant window's frmView.E_VIEW: 1 the pipes).</summary>
     Public Class clUserLivello
         Public Enum LIVELLI
-            COSTRUTTORE = 0
+            COSTRUTTORE = 1
         End Enum
     End Class
 End Namespace

@@ -186,6 +186,8 @@ Public Class ctrCollettore
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        ' The panel is reused for every manifold shown, so the list is emptied first (the load appends).
+        Me.lista.Clear()
         Me.lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.TERMINALE)
     End Sub
 
