@@ -133,8 +133,9 @@ Public Class CompilaCheckBox
 
     Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
         MyBase.OnEnabledChanged(e)
-        ' Re-enabling changes what Checked returns, so the note and listeners are refreshed.
-        If Me.Enabled Then Me.chk_CheckStateChanged(Nothing, e)
+        ' Re-enabling changes what Checked returns, so the note and listeners are refreshed; an
+        ' unanswered box leaves them as they are.
+        If Me.Enabled AndAlso Me.Checked.HasValue Then Me.chk_CheckStateChanged(Nothing, e)
     End Sub
 
     Public Event CheckedChanged As EventHandler
