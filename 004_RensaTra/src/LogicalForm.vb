@@ -71,8 +71,9 @@ Public Class LogicalForm
 		End Get
 	End Property
 
-	''' <summary>Shows the control as the form's content, filling panelControllo.</summary>
+	''' <summary>Shows the control as the form's content, filling panelControllo; the form opens at the control's size.</summary>
 	Protected Sub SettaControl(ByVal controllo As Control)
+		ClientSize = controllo.Size
 		panelControllo.Controls.Clear()
 		controllo.Dock = DockStyle.Fill
 		panelControllo.Controls.Add(controllo)

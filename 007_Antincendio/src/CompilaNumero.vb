@@ -5,6 +5,9 @@ Public Class CompilaNumero
         ' No exemption check until a condition is set.
         MyBase.New(CONDIZIONE_DEROGA.Nessuno)
         InitializeComponent()
+        ' Init_Controllo runs as the control is made, before its page sets the unit and the calculation
+        ' button: left to the page's first load, it came after them and wiped them.
+        New_Load()
     End Sub
     ''' <summary>
     ''' OnCompreso reads two values, minimum then maximum; passing only one throws. With no values,

@@ -90,7 +90,7 @@ Public Class ctrCaricoIncendioLegno
 
     Public Sub Init() Implements RensaTra.Wizard.IWizardable.Init
 
-        chkLegno.Testo = "Operatività antincendio di livello di prestazione IV (Capitolo S.9)"
+        chkLegno.Testo = "Strutture in legno"
 
         txtSuperficie.Testo = "Superficie lignea esposta al fuoco"
         txtSuperficie.UnitàDiMisura = "mq"

@@ -2,7 +2,8 @@ Namespace Controlli
 
     ''' <summary>
     ''' Procedura a passi: InitPagine aggiunge le pagine (Add, ognuna un IWizardable) e New_Load le carica dalla prima.
-    ''' Fine registra ogni pagina, chiama Finito e segnala Finish; Annulla chiama Annulla e segnala Cancel.
+    ''' Lasciando una pagina la si registra (se non si registra, si resta su di essa), così le pagine seguenti leggono
+    ''' i suoi valori; Fine registra ogni pagina, chiama Finito e segnala Finish; Annulla chiama Annulla e segnala Cancel.
     ''' </summary>
     Public Class LogicalWizard
         Inherits DevComponents.DotNetBar.Wizard
@@ -23,6 +24,7 @@ Namespace Controlli
             AddHandler WizardPageChanged, Sub(s, e) OnWizardPageChanged(New DevComponents.DotNetBar.WizardCancelPageChangeEventArgs(e.OldPage, e.NewPage, e.PageChangeSource))
             AddHandler WizardPageChanging, Sub(s, e)
                                                OnWizardPageChanging(e)
+                                               If Not e.Cancel AndAlso e.OldPage IsNot Nothing Then e.Cancel = Not Pagine(WizardPages.IndexOf(e.OldPage)).Registra()
                                                If Not e.Cancel Then SaltaPagine(e)
                                            End Sub
             AddHandler FinishButtonClick, Sub(s, e) Fine()
