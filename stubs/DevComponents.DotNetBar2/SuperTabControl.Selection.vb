@@ -24,6 +24,7 @@ Namespace DevComponents.DotNetBar
             If TabAlignment = eTabStripAlignment.Left OrElse TabAlignment = eTabStripAlignment.Right Then
                 strip.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
                 strip.WrapContents = False
+                strip.AutoSize = False
                 strip.AutoScroll = True
                 strip.Dock = If(TabAlignment = eTabStripAlignment.Left, System.Windows.Forms.DockStyle.Left, System.Windows.Forms.DockStyle.Right)
                 strip.Width = 220

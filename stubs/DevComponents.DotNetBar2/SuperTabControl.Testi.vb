@@ -5,6 +5,7 @@ Namespace DevComponents.DotNetBar
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
             ShowTabs()
+            AddHandler System.Windows.Forms.Application.Idle, AddressOf Aggiorna
         End Sub
     End Class
 End Namespace

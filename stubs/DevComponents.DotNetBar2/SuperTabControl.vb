@@ -3,7 +3,8 @@ Namespace DevComponents.DotNetBar
     Partial Public Class SuperTabControl
         Inherits System.Windows.Forms.Panel
 
-        Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28}
+        ' The strip grows to as many rows as its tabs need, so no tab wraps out of sight.
+        Private ReadOnly strip As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 28, .MinimumSize = New System.Drawing.Size(0, 28), .AutoSize = True}
 
         Public ReadOnly Property Tabs As New SubItemsCollection()
         Public Property TabStripColor As SuperTabColorTable = New SuperTabColorTable()
@@ -21,14 +22,34 @@ Namespace DevComponents.DotNetBar
                 ' a label item among the tabs (a group's title or a separator) is a label with its own text
                 If TypeOf i Is LabelItem Then strip.Controls.Add(New System.Windows.Forms.Label With {.Text = i.Text, .AutoSize = True, .Visible = i.Visible, .Tag = i}) : Continue For
                 ' a tab's text may carry DotNetBar's markup (<b>, <br/>, <font ...>): shown as its plain words
-                Dim testo = System.Text.RegularExpressions.Regex.Replace(If(i.Didascalia(), "").Replace("<br/>", " "), "<[^>]+>", "")
-                Dim b As New System.Windows.Forms.Button With {.Text = testo, .AutoSize = True, .Visible = i.Visible, .Tag = i}
+                Dim b As New System.Windows.Forms.Button With {.Text = Testo(i), .AutoSize = True, .Visible = i.Visible, .Tag = i}
                 AddHandler b.Click, Sub()
                                         Dim t = TryCast(item, SuperTabItem)
                                         If t IsNot Nothing Then SelectedTab = t Else item.RaiseClick()
                                     End Sub
                 strip.Controls.Add(b)
             Next
+        End Sub
+
+        Private Shared Function Testo(i As BaseItem) As String
+            Return System.Text.RegularExpressions.Regex.Replace(If(i.Didascalia(), "").Replace("<br/>", " "), "<[^>]+>", "")
+        End Function
+
+        ' A tab hidden or shown, or given another text, after the strip was made: its button follows it (looked at
+        ' whenever the program is idle, as the items tell no one of their changes).
+        Private Sub Aggiorna(sender As Object, e As EventArgs)
+            For Each c As System.Windows.Forms.Control In strip.Controls
+                Dim i = TryCast(c.Tag, BaseItem)
+                If i Is Nothing Then Continue For
+                If c.Visible <> i.Visible Then c.Visible = i.Visible
+                Dim t = If(TypeOf i Is LabelItem, i.Text, Testo(i))
+                If c.Text <> t Then c.Text = t
+            Next
+        End Sub
+
+        Protected Overrides Sub OnHandleDestroyed(e As EventArgs)
+            RemoveHandler System.Windows.Forms.Application.Idle, AddressOf Aggiorna
+            MyBase.OnHandleDestroyed(e)
         End Sub
         Public Property ImageAlignment As ImageAlignment
         Public Property CloseButtonPosition As eTabCloseButtonPosition
