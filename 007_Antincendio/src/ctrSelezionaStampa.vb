@@ -190,13 +190,12 @@ Public Class ctrSelezionaStampa
             'RIGHE
             AggiungiRiga(String.Empty, "Pratica Prevenzione Incendi")
 
-            ' Nessuno and LogAntincendio get no row. Mostra and Stampa skip the same two values,
-            ' so all three loops must stay in step.
+            ' Only the forms, PIN_1 to PIN_7, get a row: the case, the print page and the members
+            ' added to compile do not. Mostra and Stampa skip the same values, so all three loops
+            ' must stay in step.
             For Each tipo As Pratica.TIPO_PIN In [Enum].GetValues(GetType(Pratica.TIPO_PIN))
                 Select Case tipo
-                    Case Pratica.TIPO_PIN.Nessuno
-
-                    Case Pratica.TIPO_PIN.LogAntincendio
+                    Case Is < Pratica.TIPO_PIN.PIN_1, Is > Pratica.TIPO_PIN.PIN_7
 
                     Case Else
                         AggiungiRiga(Enumeratori.GetEnumDescription(tipo), Pratica.DescrizionePIN(tipo, False))
@@ -282,9 +281,7 @@ Public Class ctrSelezionaStampa
 
             For Each tipo As Pratica.TIPO_PIN In [Enum].GetValues(GetType(Pratica.TIPO_PIN))
                 Select Case tipo
-                    Case Pratica.TIPO_PIN.Nessuno
-
-                    Case Pratica.TIPO_PIN.LogAntincendio
+                    Case Is < Pratica.TIPO_PIN.PIN_1, Is > Pratica.TIPO_PIN.PIN_7
 
                     Case Else
                         '-------------------------------------------------------------

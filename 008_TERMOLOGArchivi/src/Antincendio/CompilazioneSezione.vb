@@ -56,8 +56,8 @@ Public MustInherit Class CompilazioneSezione
         <Description("REI/EI 90")> REI_90 = 4
         <Description("REI/EI 120")> REI_120 = 5
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        NC = 6
-        REI_NESSUNO = 7
+        <System.ComponentModel.Browsable(False)> NC = 6
+        <System.ComponentModel.Browsable(False)> REI_NESSUNO = 7
     End Enum
 
     Public Enum TIPO_R

@@ -18,8 +18,8 @@ Namespace Antincendio
             <ComponentModel.Description("Priva di aperture")> NoAperture
             <ComponentModel.Description("Con aperture")> Aperture
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            Incombustibile = 3
-            CLS = 4
+            <System.ComponentModel.Browsable(False)> Incombustibile = 3
+            <System.ComponentModel.Browsable(False)> CLS = 4
         End Enum
 
 #End Region

@@ -19,7 +19,7 @@ Namespace Antincendio
             <ComponentModel.Description("Ambienti soggetti ad affollamento superiore a 0,4 pers/mq")> Affollamento
             <ComponentModel.Description("Sistemi di vie di uscita")> Uscita
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            Sottostante = 4
+            <System.ComponentModel.Browsable(False)> Sottostante = 4
         End Enum
 
 #End Region

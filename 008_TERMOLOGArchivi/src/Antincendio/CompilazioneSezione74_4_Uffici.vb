@@ -47,7 +47,7 @@ Namespace Antincendio
             <ComponentModel.Description("Su elementi orizzontali e verticali")> Entrambi
             <ComponentModel.Description("Altro")> Altro
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            P4 = 4
+            <System.ComponentModel.Browsable(False)> P4 = 4
         End Enum
 
         ''' <summary>
@@ -209,9 +209,9 @@ Namespace Antincendio
             <ComponentModel.Description("Ad altezza inferiore di 2,5m")> AltezzaInferiore2_5
             <ComponentModel.Description("Ad altezza superiore di 2,5m")> AltezzaSuperiore2_5
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            PAREETE = 3
-            INTERNO = 4
-            ESTERNO = 5
+            <System.ComponentModel.Browsable(False)> PAREETE = 3
+            <System.ComponentModel.Browsable(False)> INTERNO = 4
+            <System.ComponentModel.Browsable(False)> ESTERNO = 5
         End Enum
 
         Public Enum TIPO_APPARECCHI

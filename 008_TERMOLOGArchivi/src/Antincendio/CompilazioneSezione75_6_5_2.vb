@@ -22,10 +22,10 @@ Public Class CompilazioneSezione75_6_5_2
         <ComponentModel.Description("Autorimesse chiuse")> Chiuse
 
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        Strutture_interrate = 2
-        Strutture_fuori_terra = 3
-        automatizzata = 4
-        semiautomatizzata = 5
+        <System.ComponentModel.Browsable(False)> Strutture_interrate = 2
+        <System.ComponentModel.Browsable(False)> Strutture_fuori_terra = 3
+        <System.ComponentModel.Browsable(False)> automatizzata = 4
+        <System.ComponentModel.Browsable(False)> semiautomatizzata = 5
     End Enum
     Public Enum TIPO_CARICO
 

@@ -35,8 +35,8 @@ Public Class CompilazioneSezione75_6_5_2_old
         <Description("Fuori terra")> Fuori
         <Description("Interrati")> Interrati
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        No = 2
-        Si = 3
+        <System.ComponentModel.Browsable(False)> No = 2
+        <System.ComponentModel.Browsable(False)> Si = 3
     End Enum
 
     Public Enum TIPO_AUTORIMESSE_old

@@ -31,9 +31,9 @@ Namespace Antincendio
             <Description("3")>
             Tre
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            pElevata = 4
-            pMedia = 5
-            pLieve = 6
+            <System.ComponentModel.Browsable(False)> pElevata = 4
+            <System.ComponentModel.Browsable(False)> pMedia = 5
+            <System.ComponentModel.Browsable(False)> pLieve = 6
         End Enum
 
         <JsonMemberName("c")>
@@ -52,8 +52,8 @@ Namespace Antincendio
             <Description("Alimentazione singola superiore")>
             Superiore
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            assTOTALITARIA = 3
-            assConforme_12845 = 4
+            <System.ComponentModel.Browsable(False)> assTOTALITARIA = 3
+            <System.ComponentModel.Browsable(False)> assConforme_12845 = 4
         End Enum
 
         <JsonMemberName("f")>

@@ -36,8 +36,8 @@ Namespace Antincendio
             <Description("SEe")>
             SEe
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            PerEsigenzeSpecifiche = 5
-            NonDefinito = 6
+            <System.ComponentModel.Browsable(False)> PerEsigenzeSpecifiche = 5
+            <System.ComponentModel.Browsable(False)> NonDefinito = 6
         End Enum
 
         <JsonMemberName("c")>

@@ -158,12 +158,12 @@ Namespace Antincendio
             <Description("Locali interrati di tipo B")>
             InterratiB = 3
             ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            Principale = 4
-            VanoScala_Esalatore = 5
-            VanoScala_Metodo1 = 6
-            VanoScala_Metodo2 = 7
-            ESTERNO = 8
-            INTERRATO = 9
+            <System.ComponentModel.Browsable(False)> Principale = 4
+            <System.ComponentModel.Browsable(False)> VanoScala_Esalatore = 5
+            <System.ComponentModel.Browsable(False)> VanoScala_Metodo1 = 6
+            <System.ComponentModel.Browsable(False)> VanoScala_Metodo2 = 7
+            <System.ComponentModel.Browsable(False)> ESTERNO = 8
+            <System.ComponentModel.Browsable(False)> INTERRATO = 9
         End Enum
     End Class
     ''' <summary>

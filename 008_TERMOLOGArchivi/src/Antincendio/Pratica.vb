@@ -97,16 +97,16 @@ Namespace Antincendio
 			<Description("PIN 7-2018")> PIN_7
 			<Description("Stampa la modulistica")> Stampa
 			' Named by the forms of 007: print-only entries and markers, with their own new numbers.
-			Nessuno = 22
-			LogAntincendio = 23
-			PIN_2_3_ISPEZIONE_STAMPA = 24
-			PIN_2_3_BASSO_RISCHIO_STAMPA = 25
-			PIN_2_3_NO_BASSO_RISCHIO_STAMPA = 26
-			PIN_2_5_FOTO_STAMPA = 27
-			PIN_2_5_IDRA_STAMPA = 28
-			PIN_3_2 = 29
-			PIN_3_3 = 30
-			NonDefinito = -1
+			<System.ComponentModel.Browsable(False)> Nessuno = 22
+			<System.ComponentModel.Browsable(False)> LogAntincendio = 23
+			<System.ComponentModel.Browsable(False)> PIN_2_3_ISPEZIONE_STAMPA = 24
+			<System.ComponentModel.Browsable(False)> PIN_2_3_BASSO_RISCHIO_STAMPA = 25
+			<System.ComponentModel.Browsable(False)> PIN_2_3_NO_BASSO_RISCHIO_STAMPA = 26
+			<System.ComponentModel.Browsable(False)> PIN_2_5_FOTO_STAMPA = 27
+			<System.ComponentModel.Browsable(False)> PIN_2_5_IDRA_STAMPA = 28
+			<System.ComponentModel.Browsable(False)> PIN_3_2 = 29
+			<System.ComponentModel.Browsable(False)> PIN_3_3 = 30
+			<System.ComponentModel.Browsable(False)> NonDefinito = -1
 		End Enum
 
 		''' <summary>

@@ -69,17 +69,17 @@ Public Class CompilazioneSezione75_6_3
         ''' </summary>
         <ComponentModel.Description("SC: autosilo")> SC
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        IMS_Impatto_Significativo = 3
-        C = 4
-        ClasseServizioIV = 5
-        Rischio_326 = 6
-        A = 7
-        AutoriparazioneAutorimesseAaPertinenze = 8
-        Non_Compilato = 9
-        smMeccanizzato = 10
-        smDeposito = 11
-        RifugioAlpino = 12
-        NonRiconducibile = 13
+        <System.ComponentModel.Browsable(False)> IMS_Impatto_Significativo = 3
+        <System.ComponentModel.Browsable(False)> C = 4
+        <System.ComponentModel.Browsable(False)> ClasseServizioIV = 5
+        <System.ComponentModel.Browsable(False)> Rischio_326 = 6
+        <System.ComponentModel.Browsable(False)> A = 7
+        <System.ComponentModel.Browsable(False)> AutoriparazioneAutorimesseAaPertinenze = 8
+        <System.ComponentModel.Browsable(False)> Non_Compilato = 9
+        <System.ComponentModel.Browsable(False)> smMeccanizzato = 10
+        <System.ComponentModel.Browsable(False)> smDeposito = 11
+        <System.ComponentModel.Browsable(False)> RifugioAlpino = 12
+        <System.ComponentModel.Browsable(False)> NonRiconducibile = 13
     End Enum
 
     ''' <summary>
@@ -103,18 +103,18 @@ Public Class CompilazioneSezione75_6_3
         ''' </summary>
         <ComponentModel.Description("AD: A > 10000 mq")> AD
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        M = 4
-        MaggioreS1 = 5
-        Minoreuguale500S2 = 6
-        P = 7
-        ssSuperiore1500 = 8
-        ssSuperore1000 = 9
-        ssInferiore1000 = 10
-        ssCompresa1000_1500 = 11
-        Minore1000 = 12
-        Minore3000 = 13
-        Minore10000 = 14
-        Oltre10000 = 15
+        <System.ComponentModel.Browsable(False)> M = 4
+        <System.ComponentModel.Browsable(False)> MaggioreS1 = 5
+        <System.ComponentModel.Browsable(False)> Minoreuguale500S2 = 6
+        <System.ComponentModel.Browsable(False)> P = 7
+        <System.ComponentModel.Browsable(False)> ssSuperiore1500 = 8
+        <System.ComponentModel.Browsable(False)> ssSuperore1000 = 9
+        <System.ComponentModel.Browsable(False)> ssInferiore1000 = 10
+        <System.ComponentModel.Browsable(False)> ssCompresa1000_1500 = 11
+        <System.ComponentModel.Browsable(False)> Minore1000 = 12
+        <System.ComponentModel.Browsable(False)> Minore3000 = 13
+        <System.ComponentModel.Browsable(False)> Minore10000 = 14
+        <System.ComponentModel.Browsable(False)> Oltre10000 = 15
     End Enum
     ''' <summary>
     ''' Classificazione delle quote espresse in metri
@@ -139,23 +139,23 @@ Public Class CompilazioneSezione75_6_3
         <ComponentModel.Description("HD: qualsiasi h, non ricomprese in HA, HB e HC")> HD
 
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        ClasseQuoteC1_C2_o_C3 = 4
-        ClasseQuoteA1 = 5
-        ClasseQuoteB = 6
-        B_1T2 = 7
-        B_3T4 = 8
-        B_5T6 = 9
-        Interrato = 10
-        minoreUguale5 = 11
-        F = 12
-        I1 = 13
-        _I = 14
-        esInferiore24 = 15
-        esCompresa24_32 = 16
-        esCompresa32_54 = 17
-        esSuperiore54 = 18
-        Sottosuolo = 19
-        NeiPressi = 20
+        <System.ComponentModel.Browsable(False)> ClasseQuoteC1_C2_o_C3 = 4
+        <System.ComponentModel.Browsable(False)> ClasseQuoteA1 = 5
+        <System.ComponentModel.Browsable(False)> ClasseQuoteB = 6
+        <System.ComponentModel.Browsable(False)> B_1T2 = 7
+        <System.ComponentModel.Browsable(False)> B_3T4 = 8
+        <System.ComponentModel.Browsable(False)> B_5T6 = 9
+        <System.ComponentModel.Browsable(False)> Interrato = 10
+        <System.ComponentModel.Browsable(False)> minoreUguale5 = 11
+        <System.ComponentModel.Browsable(False)> F = 12
+        <System.ComponentModel.Browsable(False)> I1 = 13
+        <System.ComponentModel.Browsable(False)> _I = 14
+        <System.ComponentModel.Browsable(False)> esInferiore24 = 15
+        <System.ComponentModel.Browsable(False)> esCompresa24_32 = 16
+        <System.ComponentModel.Browsable(False)> esCompresa32_54 = 17
+        <System.ComponentModel.Browsable(False)> esSuperiore54 = 18
+        <System.ComponentModel.Browsable(False)> Sottosuolo = 19
+        <System.ComponentModel.Browsable(False)> NeiPressi = 20
     End Enum
     ''' <summary>
     ''' Classificazione dell’attività
@@ -175,8 +175,8 @@ Public Class CompilazioneSezione75_6_3
         ''' </summary>
         <ComponentModel.Description("TZ: aree destinate ai servizi annessi all’autorimessa")> TZ
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        Attivita_780_1 = 2
-        RifugioAlpino = 3
+        <System.ComponentModel.Browsable(False)> Attivita_780_1 = 2
+        <System.ComponentModel.Browsable(False)> RifugioAlpino = 3
     End Enum
     ''' <summary>
     ''' Classificazione delle aree o pertinenze
@@ -200,7 +200,7 @@ Public Class CompilazioneSezione75_6_3
         ''' </summary>
         <ComponentModel.Description("TT: locali tecnici rilevanti ai fini della sicurezza antincendio")> TT
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        Non_compilato = 3
+        <System.ComponentModel.Browsable(False)> Non_compilato = 3
     End Enum
 
 

@@ -14,9 +14,9 @@ Public Class CompilazioneSezione75_6_5_7_old
         <Description("SE2")> SE2
         <Description("SE3")> SE3
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        NonRichiesto = 3
-        Diurno = 4
-        Notturno = 5
+        <System.ComponentModel.Browsable(False)> NonRichiesto = 3
+        <System.ComponentModel.Browsable(False)> Diurno = 4
+        <System.ComponentModel.Browsable(False)> Notturno = 5
     End Enum
 
     Public Enum TIPO_REALIZZAZIONE_APERTURE_old
@@ -26,7 +26,7 @@ Public Class CompilazioneSezione75_6_5_7_old
         <Description("SEd")> SEd
         <Description("SEe")> SEe
         ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        Camini = 5
+        <System.ComponentModel.Browsable(False)> Camini = 5
     End Enum
 
     ' SEZIONE :
