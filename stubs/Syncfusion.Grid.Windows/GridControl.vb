@@ -462,7 +462,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Protected Overrides Sub OnCellBeginEdit(e As System.Windows.Forms.DataGridViewCellCancelEventArgs)
             Dim a As New GridCurrentCellActivatingEventArgs(e.RowIndex + 1, e.ColumnIndex + 1)
             RaiseEvent CurrentCellActivating(Me, a)
-            e.Cancel = e.Cancel OrElse a.Cancel
+            e.Cancel = e.Cancel OrElse a.Cancel OrElse CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1)
             If Not e.Cancel Then e.Cancel = AvviaModifica()
             MyBase.OnCellBeginEdit(e)
         End Sub
@@ -531,6 +531,7 @@ Namespace Syncfusion.Windows.Forms.Grid
         Protected Overrides Sub OnCellClick(e As System.Windows.Forms.DataGridViewCellEventArgs)
             MyBase.OnCellClick(e)
             RaiseEvent CellClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, e.ColumnIndex + 1, Nothing))
+            If CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1) Then CliccaSpunta(e.RowIndex + 1, e.ColumnIndex + 1)
         End Sub
 
         Protected Overrides Sub OnCellDoubleClick(e As System.Windows.Forms.DataGridViewCellEventArgs)
@@ -540,9 +541,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Protected Overrides Sub OnCellContentClick(e As System.Windows.Forms.DataGridViewCellEventArgs)
             MyBase.OnCellContentClick(e)
-            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso String.Equals(Model(e.RowIndex + 1, e.ColumnIndex + 1).CellType, "CheckBox", StringComparison.OrdinalIgnoreCase) Then
-                RaiseEvent CheckBoxClick(Me, New GridCellClickEventArgs(e.RowIndex + 1, e.ColumnIndex + 1, Nothing))
-            ElseIf e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso String.Equals(Model(e.RowIndex + 1, e.ColumnIndex + 1).CellType, "PushButton", StringComparison.OrdinalIgnoreCase) Then
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 AndAlso String.Equals(Model(e.RowIndex + 1, e.ColumnIndex + 1).CellType, "PushButton", StringComparison.OrdinalIgnoreCase) Then
                 RaiseEvent CellButtonClicked(Me, New GridCellButtonClickedEventArgs(e.RowIndex + 1, e.ColumnIndex + 1))
             End If
         End Sub
@@ -557,7 +556,10 @@ Namespace Syncfusion.Windows.Forms.Grid
                 If b.Cancel Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.Focus
             End If
             parts = ChiediDisegno(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1, parts)
+            Dim spunta = CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1)
+            If spunta Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.ContentForeground
             e.Paint(e.ClipBounds, parts)
+            If spunta Then DisegnaSpunta(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1)
             e.Handled = True
             RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))
             DisegnaCornice(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1)
