@@ -239,6 +239,71 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Page 1 of a 74 case with its Sì/No boxes unanswered: disabling and enabling its window again (as Mono does to the
+    ' main window when a modal dialog closes) leaves the boxes' dependants as they were (the handlers threw on an empty
+    ' answer and the program closed).
+    <Fact>
+    Public Sub Pagina74_RiabilitataSenzaRisposte()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_riabilita_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Nuovo()
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Dim pagina = Antincendio.ctrCompilazioneBase.GetCtrCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, "0")
+        Using f As New Form
+            f.Controls.Add(pagina)
+            f.Show()
+            pagina.New_Load(TERMOLOG.Archivi.Antincendio.HelperAntincendio.TipoCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, "0"))
+            Dim righe = pagina.Controls.Find("tbl", True)(0).Controls.Cast(Of Control)().ToList()
+            Dim prima = righe.Select(Function(c) c.Enabled).ToList()
+            f.Enabled = False
+            f.Enabled = True
+            Assert.Equal(prima, righe.Select(Function(c) c.Enabled).ToList())
+            f.Close()
+        End Using
+    End Sub
+
+    ' The fire-load wizard: the surface typed on its first page reaches the results page, which computes
+    ' qf = 50000 kg * 17.5 MJ/kg * 0.8 / 1800 m2 (the first page was stored only at Finish, after the results).
+    <Fact>
+    Public Sub CaricoIncendio_PaginaRegistrataLasciandola()
+        Dim carico = CaricoDiProva()
+        Using f As New Form With {.Size = New Size(1300, 700)}, wizard As New Antincendio.ctrCalcoloCaricoIncendio With {.Analisi = carico, .Dock = DockStyle.Fill}
+            f.Controls.Add(wizard)
+            f.Show()
+            wizard.New_Load()
+            CType(wizard.Controls.Find("txtSuperficie", True)(0), Antincendio.CompilaNumero).Value = 1800
+            Dim avanti = wizard.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of Button)()).First(Function(b) b.Text = "Next >")
+            For i = 1 To 3
+                avanti.PerformClick()
+            Next
+            f.Close()
+        End Using
+        Assert.Equal(50000 * 17.5F * 0.8F / 1800, carico.qf, 1)
+    End Sub
+
+    ' The Stampa page of a 74 case: each form's row holds that form's code, so a ticked row prints its own form (Stampa
+    ' prints the form numbered as the row; the members added to the enum shifted the rows: PIN 1's row printed PIN 2).
+    <Fact>
+    Public Sub PaginaStampa_RigaDiOgniModulo()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_stampa_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Nuovo()
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Using f As New Form With {.Size = New Size(1200, 800)}, pannello As New Antincendio.ctrSelezionaStampa
+            f.Controls.Add(pannello)
+            f.Show()
+            pannello.New_Load()
+            Dim griglia = pannello.Controls.Find("tblDoc", True)(0).Controls.OfType(Of RensaTra.Controlli.LogicalGrid)().Single()
+            Assert.Equal(23, griglia.RowCount)
+            For r = 2 To 21
+                Assert.Equal(LOGICAL_Strumenti.Utility.Enumeratori.Enumeratori.GetEnumDescription(CType(r - 1, TERMOLOG.Archivi.Antincendio.Pratica.TIPO_PIN)), griglia.Item(r, 2).Text)
+            Next
+            f.Close()
+        End Using
+    End Sub
+
     ' The prototype of the case database as the README's start steps put it in the user's archive folder.
     Private Shared Sub PrototipoInstallato()
         Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)
