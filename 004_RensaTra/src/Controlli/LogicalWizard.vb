@@ -12,13 +12,11 @@ Namespace Controlli
         Public Event Cancel As System.ComponentModel.CancelEventHandler
 
         Protected Friend WithEvents panelFooter As New DevComponents.DotNetBar.PanelEx With {.Dock = DockStyle.Bottom, .Visible = False}
-        Public Property HeaderImageVisible As Boolean = True
-        Public Property FinishButtonText As String = "Fine"
-        Public Property ButtonHeight As Integer = 23
-        Public Property HelpButtonVisible As Boolean = True
         Private ReadOnly Pagine As New List(Of Wizard.IWizardable)
 
         Public Sub New()
+            ' The finish button's text, its height and the help button are the wizard's own (its callers set them).
+            FinishButtonText = "Fine"
             Controls.Add(panelFooter)
             InitPagine()
             AddHandler WizardPageChanged, Sub(s, e) OnWizardPageChanged(New DevComponents.DotNetBar.WizardCancelPageChangeEventArgs(e.OldPage, e.NewPage, e.PageChangeSource))
