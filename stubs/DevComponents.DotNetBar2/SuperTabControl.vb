@@ -14,7 +14,8 @@ Namespace DevComponents.DotNetBar
             AddHandler Tabs.Changed, Sub() ShowTabs()
         End Sub
 
-        ' One button per tab: a SuperTabItem brings its panel to the front, a ButtonItem runs its command.
+        ' One button per tab: a SuperTabItem brings its panel to the front, a CheckBoxItem is ticked or cleared, a ButtonItem
+        ' runs its command.
         Private Sub ShowTabs()
             strip.Controls.Clear()
             For Each i As BaseItem In Tabs
@@ -25,7 +26,13 @@ Namespace DevComponents.DotNetBar
                 Dim b As New System.Windows.Forms.Button With {.Text = Testo(i), .AutoSize = True, .Visible = i.Visible, .Tag = i}
                 AddHandler b.Click, Sub()
                                         Dim t = TryCast(item, SuperTabItem)
-                                        If t IsNot Nothing Then SelectedTab = t Else item.RaiseClick()
+                                        If t IsNot Nothing Then
+                                            SelectedTab = t
+                                        ElseIf TypeOf item Is CheckBoxItem Then
+                                            DirectCast(item, CheckBoxItem).CliccatoDallUtente()
+                                        Else
+                                            item.RaiseClick()
+                                        End If
                                     End Sub
                 strip.Controls.Add(b)
             Next
