@@ -112,7 +112,7 @@ Public Class WordProcessorTests
         Using f = Apri()
             f.textControl1.Text = "Corpo"
             Clicca(f, "mnuFormat_HeadersAndFooters")
-            Dim box = f.textControl1.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of TextBox)()).Single()
+            Dim box = f.textControl1.Parent.Controls.OfType(Of Panel)().SelectMany(Function(c) c.Controls.OfType(Of TextBox)()).Single()
             Assert.True(box.Focused)
             box.Text = "Studio Rossi"
             ScegliFile(nome)
