@@ -155,4 +155,26 @@ Public Class CanneFumarieTests
             File.Delete(combustibili)
         End Try
     End Sub
+
+    ' The new-project wizard's kinds of calculation, chimney and generator reach the project as picked (what the list
+    ' shows is the kind the project carries).
+    <Fact>
+    Public Sub Wizard_porta_nel_progetto_i_tipi_scelti()
+        Globale.ilProgettoCanna = New ProgettoCannaFumaria
+        Using w As New frmWizard
+            Dim scegli = Function(nome As String, i As Integer)
+                             Dim c = CType(w.Controls.Find(nome, True)(0), ComboBox)
+                             c.SelectedIndex = i
+                             Return c.SelectedItem.ToString()
+                         End Function
+            Dim calcolo = scegli("cmbTipoDiCalcolo", 1), camino = scegli("cmbTipoCamino", 1), generatore = scegli("cmbTipoGeneratore", 1)
+            Chiama(w, "Registra")
+            Assert.Equal(ProgettoCannaFumaria.E_TIPO_CALCOLO.PRESSIONE, Globale.ilProgettoCanna.TipoDiCalcolo)
+            Assert.Equal(calcolo, Globale.GetEnumDescription(Globale.ilProgettoCanna.TipoDiCalcolo))
+            Assert.Equal(ProgettoCannaFumaria.E_TIPO_CAMINO.BILANCIATO, Globale.ilProgettoCanna.TipoCamino)
+            Assert.Equal(camino, Globale.GetEnumDescription(Globale.ilProgettoCanna.TipoCamino))
+            Assert.Equal(generatore, Globale.GetEnumDescription(Globale.ilProgettoCanna.TipoGeneratore))
+            Assert.Equal(Globale.ilProgettoCanna.TipoGeneratore, Globale.ilProgettoCanna.Generatori(0).Tipo)
+        End Using
+    End Sub
 End Class

@@ -30,12 +30,8 @@ Namespace CanneFumarie
          ' members the CanneFumarie program (010) names
          A_PAVIMENTO
          BARE
-         CAMINETTO
          Canna_a_tubi_paralleli
-         Non_bilanciato = NONBILANCIATO
          UNIFICATO = 6
-         singolo_incassato
-         singolo_modulare
       End Enum
       Public Property TipoCamino As E_TIPO_CAMINO
       Public Property TipoGeneratore As GeneratoreCanne.E_TIPO
@@ -44,10 +40,6 @@ Namespace CanneFumarie
          <Description("Tiraggio naturale (in depressione)")> DEPRESSIONE = 0
          <Description("Funzionamento in pressione")> PRESSIONE
          ' members the CanneFumarie program (010) names
-         BY_DEPRESSIONE_IN_CAMINO = DEPRESSIONE
-         CALCOLO_10641_1_v2008 = 5
-         CALCOLO_17151_1_2021
-         MULTIPLO
          Termoingegneria
       End Enum
 

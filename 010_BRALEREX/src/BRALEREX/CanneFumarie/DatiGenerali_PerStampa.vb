@@ -160,8 +160,8 @@ Namespace TERMOLOG.CanneFumarie
                         End If
 
                     Case "FunzSist".ToUpper
-                        ' Any chimney type other than Non_bilanciato is reported as balanced.
-                        If ilProgettoCanna.TipoCamino = ProgettoCannaFumaria.E_TIPO_CAMINO.Non_bilanciato Then
+                        ' Any chimney type other than NONBILANCIATO is reported as balanced.
+                        If ilProgettoCanna.TipoCamino = ProgettoCannaFumaria.E_TIPO_CAMINO.NONBILANCIATO Then
                             unCampo.Text = "Non bilanciato"
                         Else
                             unCampo.Text = "Bilanciato"

@@ -59,15 +59,15 @@ Public Class ctrDatiGenerali
         LookupAnagrafica1.setFont()
 
         cmbTipoDiProgetto.Items.Add(GetEnumDescription(New ProgettoCannaFumaria.E_TIPO_PROGETTO))
-        For Each i In System.Enum.GetValues(GeneratoreCanne.E_TIPO.GAS_MULTI.GetType)
+        For Each i In System.Enum.GetValues(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_ARIA_SOFFIATA.GetType)
             cmbTipoGeneratore.Items.Add(GetEnumDescription(i))
         Next
         ' Registra stores SelectedIndex directly, so the item order here has to match the values
         ' Mostra reads back.
         cmbTipoDiCalcolo.Items.Add(GetEnumDescription(New ProgettoCannaFumaria.E_TIPO_CALCOLO))
-        cmbTipoDiCalcolo.Items.Add(GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CALCOLO.MULTIPLO))
+        cmbTipoDiCalcolo.Items.Add(GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CALCOLO.PRESSIONE))
         cmbTipoCamino.Items.Add(GetEnumDescription(New ProgettoCannaFumaria.E_TIPO_CAMINO))
-        cmbTipoCamino.Items.Add(GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CAMINO.CAMINETTO))
+        cmbTipoCamino.Items.Add(GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CAMINO.BILANCIATO))
         ' Setting this fires settatipogeneratori, which replaces the list filled above. No
         ' calculation type is selected yet, so its non-zero branch is used.
         cmbTipoCamino.SelectedIndex = 0
@@ -121,9 +121,9 @@ Public Class ctrDatiGenerali
             .txtEdificio.Text = ilProgettoCanna.DatiGenerali.Nome
 
             ' This is set after the calculation and chimney types because each of their changes
-            ' rebuilds the generator list and resets it to 0. The stored value is a position in
-            ' that filtered list, not an E_TIPO value.
-            .cmbTipoGeneratore.SelectedIndex = ilProgettoCanna.TipoGeneratore
+            ' rebuilds the generator list and resets it to 0. The stored E_TIPO is found in that
+            ' filtered list by its tag.
+            .cmbTipoGeneratore.SelectedIndex = tagsGeneratori.IndexOf(ilProgettoCanna.TipoGeneratore)
             Dim ls As New LoadSettings
             ' When the saved binary holds more than one byte, the formatted text replaces the
             ' plain Descrizione set above.
@@ -195,7 +195,7 @@ Public Class ctrDatiGenerali
             ilProgettoCanna.DatiAmbiente.T2 = .txtComune.ComuneSelezionato.TRif
             ilProgettoCanna.Città.Indirizzo = .txtIndirizzo.Text
             ilProgettoCanna.Città.Civico = .txtIndirizzo_civico.Text
-            ilProgettoCanna.TipoGeneratore = .cmbTipoGeneratore.SelectedIndex
+            ilProgettoCanna.TipoGeneratore = tagsGeneratori(.cmbTipoGeneratore.SelectedIndex)
             ' Generatori(0) must already exist. The enum comes from the tag at the same position
             ' as the combo selection.
             ilProgettoCanna.Generatori(0).Tipo = tagsGeneratori(.cmbTipoGeneratore.SelectedIndex)
@@ -349,7 +349,7 @@ Public Class ctrDatiGenerali
 
     ''' <summary>
     ''' This rebuilds the generator choices from the calculation and chimney indexes. For example,
-    ''' calculation 0 with chimney 0 gives CA, COND_GAS, GAS and GAS_CONC.
+    ''' calculation 0 with chimney 0 gives the four natural-draught open generators.
     ''' </summary>
     Private Sub settatipogeneratori()
 
@@ -358,33 +358,33 @@ Public Class ctrDatiGenerali
         Me.tagsGeneratori.Clear()
         If Me.cmbTipoDiCalcolo.SelectedIndex = 0 Then
             If Me.cmbTipoCamino.SelectedIndex = 0 Then
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.CA))
-                Me.tagsGeneratori.Add(E_TIPO.CA)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.COND_GAS))
-                Me.tagsGeneratori.Add(E_TIPO.COND_GAS)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.GAS))
-                Me.tagsGeneratori.Add(E_TIPO.GAS)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.GAS_CONC))
-                Me.tagsGeneratori.Add(E_TIPO.GAS_CONC)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_NATURALE_TIPOB))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_NATURALE_TIPOB)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_NATURALE_STUFA))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_NATURALE_STUFA)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_NATURALE_TERMOCAMINO_CHIUSO))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_NATURALE_TERMOCAMINO_CHIUSO)
             Else
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.EN_CARINA_ISOLATO))
-                Me.tagsGeneratori.Add(E_TIPO.EN_CARINA_ISOLATO)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_NATURALE_COASSIALE))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_NATURALE_COASSIALE)
             End If
         Else
             If Me.cmbTipoCamino.SelectedIndex = 0 Then
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.GAS_MULTI))
-                Me.tagsGeneratori.Add(E_TIPO.GAS_MULTI)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.GPL))
-                Me.tagsGeneratori.Add(E_TIPO.GPL)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.GPL_COND))
-                Me.tagsGeneratori.Add(E_TIPO.GPL_COND)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.GPL_CONC))
-                Me.tagsGeneratori.Add(E_TIPO.GPL_CONC)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_FORZATO_ARIA_SOFFIATA))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_FORZATO_ARIA_SOFFIATA)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.ARIA_SOFFIATA_CONDENSAZIONE))
+                Me.tagsGeneratori.Add(E_TIPO.ARIA_SOFFIATA_CONDENSAZIONE)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_FORZATO_STUFA_PELLET))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_FORZATO_STUFA_PELLET)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO)
             Else
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.EN_CARINA_IN_CAMINO))
-                Me.tagsGeneratori.Add(E_TIPO.EN_CARINA_IN_CAMINO)
-                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.CA_AGG))
-                Me.tagsGeneratori.Add(E_TIPO.CA_AGG)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIPOC_COASSIALE_CONDENSAZIONE))
+                Me.tagsGeneratori.Add(E_TIPO.TIPOC_COASSIALE_CONDENSAZIONE)
+                Me.cmbTipoGeneratore.Items.Add(GetEnumDescription(E_TIPO.TIRAGGIO_FORZATO_TIPOC_COASSIALE))
+                Me.tagsGeneratori.Add(E_TIPO.TIRAGGIO_FORZATO_TIPOC_COASSIALE)
             End If
         End If
         ' Every branch adds at least one item, so index 0 always exists. This also fires the

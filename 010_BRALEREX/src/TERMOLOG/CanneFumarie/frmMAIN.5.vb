@@ -270,17 +270,17 @@ Partial Public Class frmMAIN
                 Select Case nodo.Tipo
                     Case GeneratoreCanne.E_TIPO.CAMINETTO
                         Me.CtrGeneratoreCamino1.Generatore = nodo
-                        Me.CtrGeneratoreCamino1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.BY_DEPRESSIONE_IN_CAMINO
+                        Me.CtrGeneratoreCamino1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.DEPRESSIONE
                         Me.CtrGeneratoreCamino1.New_Load()
                         Me.CtrGeneratoreCamino1.Visible = True
                     Case GeneratoreCanne.E_TIPO.MOTORE
                         Me.CtrGeneratoreSingolo1.Generatore = nodo
-                        Me.CtrGeneratoreSingolo1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.BY_DEPRESSIONE_IN_CAMINO
+                        Me.CtrGeneratoreSingolo1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.DEPRESSIONE
                         Me.CtrGeneratoreSingolo1.New_Load()
                         Me.CtrGeneratoreSingolo1.Visible = True
                     Case Else
                         Me.CtrGeneratoreSingolo1.Generatore = nodo
-                        Me.CtrGeneratoreSingolo1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.BY_DEPRESSIONE_IN_CAMINO
+                        Me.CtrGeneratoreSingolo1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.DEPRESSIONE
                         Me.CtrGeneratoreSingolo1.New_Load()
                         Me.CtrGeneratoreSingolo1.Visible = True
                 End Select

@@ -57,16 +57,16 @@ Public Class frmWizard
 
         cmbTipoDiProgetto.SelectedIndex = 0
 
-        cmbTipoCamino.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CAMINO.singolo_modulare))
-        cmbTipoCamino.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CAMINO.singolo_incassato))
+        cmbTipoCamino.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CAMINO.NONBILANCIATO))
+        cmbTipoCamino.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CAMINO.BILANCIATO))
         cmbTipoCamino.SelectedIndex = 0
 
         ' Default town is the one saved by the last Registra.
         ilProgettoCanna.Città.Nome = My.Settings.Comune
 
 
-        cmbTipoDiCalcolo.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CALCOLO.CALCOLO_17151_1_2021))
-        cmbTipoDiCalcolo.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CALCOLO.CALCOLO_10641_1_v2008))
+        cmbTipoDiCalcolo.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CALCOLO.DEPRESSIONE))
+        cmbTipoDiCalcolo.Items.Add(Globale.GetEnumDescription(ProgettoCannaFumaria.E_TIPO_CALCOLO.PRESSIONE))
         cmbTipoDiCalcolo.SelectedIndex = 0
 
         settatipogeneratori()
@@ -99,45 +99,45 @@ Public Class frmWizard
         If cmbTipoDiCalcolo.SelectedIndex = 0 Then
 
             If cmbTipoCamino.SelectedIndex = 0 Then ''''singolo modulare - monoblocco camino stufa
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Caldaia_canna_singola_dimensionamento_monoblocco))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Caldaia_canna_singola_dimensionamento_monoblocco)
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Stufa_canna_singola_dimensionamento_monoblocco))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Stufa_canna_singola_dimensionamento_monoblocco)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_TIPOB))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_TIPOB)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_STUFA))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_STUFA)
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Camino_1_generatore_canna_singola_dimensionamento_monoblocco))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Camino_1_generatore_canna_singola_dimensionamento_monoblocco)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO)
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Camini_2_e_piu_generatori_canna_singola_dimensionamento_monoblocco))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Camini_2_e_piu_generatori_canna_singola_dimensionamento_monoblocco)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_TERMOCAMINO_CHIUSO))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_TERMOCAMINO_CHIUSO)
 
 
             Else
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.GENERICO_MONOBLOCCO))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.GENERICO_MONOBLOCCO)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_COASSIALE))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_COASSIALE)
 
             End If
         Else
 
             If cmbTipoCamino.SelectedIndex = 0 Then ''''singolo modulare - monoblocco camino stufa
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Singolo))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Singolo)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_ARIA_SOFFIATA))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_ARIA_SOFFIATA)
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Sezione_isolata_con_condensazione_dimensionamento_modulare))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Sezione_isolata_con_condensazione_dimensionamento_modulare)
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Sezione_isolata_senza_condensazione_dimensionamento_modulare))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Sezione_isolata_senza_condensazione_dimensionamento_modulare)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.ARIA_SOFFIATA_CONDENSAZIONE))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.ARIA_SOFFIATA_CONDENSAZIONE)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_STUFA_PELLET))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_STUFA_PELLET)
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Gruppi_2))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Gruppi_2)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO)
 
             Else
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.GENERICO_COMPONENTE))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.GENERICO_COMPONENTE)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIPOC_COASSIALE_CONDENSAZIONE))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIPOC_COASSIALE_CONDENSAZIONE)
 
-                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.Singolo_incassato))
-                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.Singolo_incassato)
+                cmbTipoGeneratore.Items.Add(Globale.GetEnumDescription(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_TIPOC_COASSIALE))
+                tagsGeneratori.Add(GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_TIPOC_COASSIALE)
 
             End If
 
@@ -186,7 +186,7 @@ Public Class frmWizard
         cmbTipoDiCalcolo.SelectedIndex = ilProgettoCanna.TipoDiCalcolo
         cmbTipoDiProgetto.SelectedIndex = ilProgettoCanna.TipoDiProgetto
         cmbTipoCamino.SelectedIndex = ilProgettoCanna.TipoCamino
-        cmbTipoGeneratore.SelectedIndex = ilProgettoCanna.TipoGeneratore
+        cmbTipoGeneratore.SelectedIndex = tagsGeneratori.IndexOf(ilProgettoCanna.TipoGeneratore)
 
         txtComune.TextRicerca = ilProgettoCanna.Città.Nome
 
@@ -246,7 +246,7 @@ Public Class frmWizard
         ' Crea builds the Generatori list the loop below relies on, so it must run first.
         ilProgettoCanna.Crea(txtNumGen.Value, selectedGeneratore.Id)
 
-        ilProgettoCanna.TipoGeneratore = cmbTipoGeneratore.SelectedIndex
+        ilProgettoCanna.TipoGeneratore = tagsGeneratori(cmbTipoGeneratore.SelectedIndex)
 
         For index = 0 To ilProgettoCanna.Generatori.Count - 1
 

@@ -67,46 +67,24 @@ Public Class GeneratoreCanne
         <Description("Caldaia con uscita coassiale a tiraggio naturale")> TIRAGGIO_NATURALE_COASSIALE
         ' members the CanneFumarie program (010) names
         A_PAVIMENTO
-        CA
         CAMINETTO
-        CA_AGG
         COGENERAZIONE
         CONDENSAZIONE
-        COND_GAS
         Caldaia_A_Condensazione
         Caldaia_Aperta
         Caldaia_Camera_Stagna
         Caldaia_Cogenerativa_Aperta
         Caldaia_Cogenerativa_Chiusa
-        Caldaia_canna_singola_dimensionamento_monoblocco
-        Camini_2_e_piu_generatori_canna_singola_dimensionamento_monoblocco
-        Camino_1_generatore_canna_singola_dimensionamento_monoblocco
-        EN_CARINA_IN_CAMINO
-        EN_CARINA_ISOLATO
         FORZATO_GAS
         FORZATO_LIQUIDO
         FORZATO_PRESSOFUSIONE
         FORZATO_TEMP_ALTA
         FORZATO_TEMP_MEDIA
-        GAS
-        GAS_CONC
-        GAS_MULTI
-        GENERICO_COMPONENTE
-        GENERICO_MONOBLOCCO
-        GPL
-        GPL_CONC
-        GPL_COND
         GRUPPO_ELETTROGENO
-        Gruppi_2
         MOTORE
         SCALDAACQUA_ISTANTANEO
         STUFA_GPL
         STUFA_PELLET
-        Sezione_isolata_con_condensazione_dimensionamento_modulare
-        Sezione_isolata_senza_condensazione_dimensionamento_modulare
-        Singolo
-        Singolo_incassato
-        Stufa_canna_singola_dimensionamento_monoblocco
         TERMOCAMINO
         Tipo_A0
         Tipo_A7
