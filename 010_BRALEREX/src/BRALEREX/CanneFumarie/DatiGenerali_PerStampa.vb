@@ -191,25 +191,25 @@ Namespace TERMOLOG.CanneFumarie
                     Case "Combustibile".ToUpper
                         ' A fuel not listed here leaves the field's template text unchanged.
                         Select Case ilProgettoCanna.Generatori.Item(0).Combustibile
-                            Case GeneratoreCanne.E_COMBUSTIBILE.Antracite
+                            Case GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE
                                 unCampo.Text = "Antracite"
-                            Case GeneratoreCanne.E_COMBUSTIBILE.Coke
+                            Case GeneratoreCanne.E_COMBUSTIBILE.CARBONE_COKE
                                 unCampo.Text = "Carbone coke"
                             Case GeneratoreCanne.E_COMBUSTIBILE.Gasolio
                                 unCampo.Text = "Gasolio"
                             Case GeneratoreCanne.E_COMBUSTIBILE.GPL
                                 unCampo.Text = "GPL"
-                            Case GeneratoreCanne.E_COMBUSTIBILE.LegnaSeccoAria
+                            Case GeneratoreCanne.E_COMBUSTIBILE.LEGNA_23
                                 unCampo.Text = "Legna 33% umidità"
-                            Case GeneratoreCanne.E_COMBUSTIBILE.LegnaUmidoAria
+                            Case GeneratoreCanne.E_COMBUSTIBILE.LEGNA_33
                                 unCampo.Text = "Legna 50% umidità"
                             Case GeneratoreCanne.E_COMBUSTIBILE.Metano
                                 unCampo.Text = "Metano"
-                            Case GeneratoreCanne.E_COMBUSTIBILE.OlioCombustibile1
+                            Case GeneratoreCanne.E_COMBUSTIBILE.OLIO_1_S
                                 unCampo.Text = "Olio combustibile 1% S"
-                            Case GeneratoreCanne.E_COMBUSTIBILE.OlioCombustibile2
+                            Case GeneratoreCanne.E_COMBUSTIBILE.OLIO_2_S
                                 unCampo.Text = "Olio combustibile 2% S"
-                            Case GeneratoreCanne.E_COMBUSTIBILE.OlioCombustibile4
+                            Case GeneratoreCanne.E_COMBUSTIBILE.OLIO_4_S
                                 unCampo.Text = "Olio combustibile 4% S"
                             Case GeneratoreCanne.E_COMBUSTIBILE.Pellets
                                 unCampo.Text = "Pellets"

@@ -356,7 +356,7 @@ Public Class ctrGeneratoreSingolo
 			' Compares the combo index with GeneratoreCanne.E_COMBUSTIBILE values, so it depends
 			' on the index-equals-value rule from initForm. The kf box is editable only for the
 			' wood, pellet and coal fuels listed.
-			Case GeneratoreCanne.E_COMBUSTIBILE.LEGNA_30, GeneratoreCanne.E_COMBUSTIBILE.LEGNA_50, GeneratoreCanne.E_COMBUSTIBILE.PELLETS, GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE, GeneratoreCanne.E_COMBUSTIBILE.CARBONE_COKE
+			Case GeneratoreCanne.E_COMBUSTIBILE.LEGNA_23, GeneratoreCanne.E_COMBUSTIBILE.LEGNA_33, GeneratoreCanne.E_COMBUSTIBILE.PELLETS, GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE, GeneratoreCanne.E_COMBUSTIBILE.CARBONE_COKE
 				' I seguenti pannelli saranno attivati solo nel caso di calcolo perdita al camino
 				txtFumi_fattore.Enabled = True
 			Case Else
@@ -817,7 +817,7 @@ Public Class ctrGeneratoreSingolo
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS_NATURALE_FUMI_SECCHI
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.METANO
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.LEGNA
-                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.LEGNA_30
+                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.LEGNA_23
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.OLIOCOMBUSTIBILE
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.OLIO_2_S
         End Select

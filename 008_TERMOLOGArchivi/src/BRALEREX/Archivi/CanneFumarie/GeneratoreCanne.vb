@@ -31,16 +31,6 @@ Public Class GeneratoreCanne
         <Description("Legna 23.3% umidità")> LEGNA_23
         <Description("Legna 33.3% umidità")> LEGNA_33
         <Description("Pellets")> PELLETS
-        ' members the CanneFumarie program (010) names
-        Antracite
-        Coke
-        LEGNA_30
-        LEGNA_50
-        LegnaSeccoAria
-        LegnaUmidoAria
-        OlioCombustibile1
-        OlioCombustibile2
-        OlioCombustibile4
     End Enum
 
     Public Enum E_MODULAZIONE
