@@ -295,29 +295,17 @@ Namespace CanneFumarie
             <Description("Condotto ventilato")> CONDOTTO_VENTILATO
             <Description("valore noto")> VALORE_NOTO
             ' members the CanneFumarie program (010) names
-            APERTURA_PORTA
             Canale_da_fumo_con_paratia_REI_120
-            SEMPRE_LIBERA
         End Enum
         Public Enum E_TIPO_CONDOTTI
             <Description("Condotto semplice/Canali separati")> CONDOTTO_SEMPLICE_CANALI_SEPARATI
             <Description("Condotti adiacenti/Canali separati")> CONDOTTI_ADIACENTI_CANALI_SEPARATI
             <Description("Condotti adiacenti/Canali coassiali")> CONDOTTI_ADIACENTI_CANALI_COASSIALI
             <Description("Condotti coassiali/Canali coassiali")> CONDOTTI_COASSIALI_CANALI_COASSIALI
-            ' members the CanneFumarie program (010) names
-            METALLICI_LISCI
-            METALLICI_SCABRI
-            MURATURA_LISCI
-            MURATURA_SCABRI
         End Enum
         Public Enum E_TIPO_FUNZ_CAMINO
             <Description("Secco")> SECCO
             <Description("Umido")> UMIDO
-            ' members the CanneFumarie program (010) names
-            A_secco = SECCO
-            Camino_Umido = UMIDO
-            TIRAGGIO_FORZATO
-            TIRAGGIO_NATURALE
         End Enum
         Private pTipoCondotti As E_TIPO_CONDOTTI
         Private pFunzionamentoCamino As E_TIPO_FUNZ_CAMINO

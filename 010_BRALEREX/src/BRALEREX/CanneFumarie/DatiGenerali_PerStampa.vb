@@ -144,15 +144,15 @@ Namespace TERMOLOG.CanneFumarie
 
                     Case "FunzCam".ToUpper
                         ' Any calculation type other than Depressione is reported as pressure, and
-                        ' any mode other than A_secco as wet.
+                        ' any mode other than SECCO as wet.
                         If ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.Depressione Then
-                            If ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.A_secco Then
+                            If ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.SECCO Then
                                 unCampo.Text = "In depressione, a secco"
                             Else
                                 unCampo.Text = "In depressione, a umido"
                             End If
                         Else
-                            If ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.A_secco Then
+                            If ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.SECCO Then
                                 unCampo.Text = "In pressione, a secco"
                             Else
                                 unCampo.Text = "In pressione, a umido"

@@ -56,16 +56,16 @@ Public Class ctrDatiAmbiente
 
         ' Items must be added in enum order, because SelectedIndex is stored and compared as the
         ' enum value.
-        cmbFunzionamentoCamino.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_FUNZ_CAMINO.TIRAGGIO_NATURALE))
-        cmbFunzionamentoCamino.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_FUNZ_CAMINO.TIRAGGIO_FORZATO))
+        cmbFunzionamentoCamino.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_FUNZ_CAMINO.SECCO))
+        cmbFunzionamentoCamino.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_FUNZ_CAMINO.UMIDO))
 
-        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.METALLICI_LISCI))
-        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.METALLICI_SCABRI))
-        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.MURATURA_LISCI))
-        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.MURATURA_SCABRI))
+        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.CONDOTTO_SEMPLICE_CANALI_SEPARATI))
+        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.CONDOTTI_ADIACENTI_CANALI_SEPARATI))
+        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.CONDOTTI_ADIACENTI_CANALI_COASSIALI))
+        cmbTipoCondotti.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_TIPO_CONDOTTI.CONDOTTI_COASSIALI_CANALI_COASSIALI))
 
-        cmbAdduzione.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_APERTURA_ADDUZIONE.SEMPRE_LIBERA))
-        cmbAdduzione.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_APERTURA_ADDUZIONE.APERTURA_PORTA))
+        cmbAdduzione.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_APERTURA_ADDUZIONE.ASSENTE))
+        cmbAdduzione.Items.Add(Archivi.Globale.GetEnumDescription(DatiAmbiente.E_APERTURA_ADDUZIONE.ARIA_APERTA))
 
 
         RibbonControl.initExpandable(ExpandablePanelAdduzione, True, False, True)
@@ -202,7 +202,7 @@ Public Class ctrDatiAmbiente
         ' Disabled fields keep their text and are still written back by Registra.
         Select Case cmbAdduzione.SelectedIndex
 
-            Case DatiAmbiente.E_APERTURA_ADDUZIONE.SEMPRE_LIBERA
+            Case DatiAmbiente.E_APERTURA_ADDUZIONE.ASSENTE
                 txtAdduzione_D.Enabled = False
                 txtAdduzione_L.Enabled = False
                 txtAdduzione_z.Enabled = False

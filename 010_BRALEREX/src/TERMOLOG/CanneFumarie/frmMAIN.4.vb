@@ -168,7 +168,7 @@ Partial Public Class frmMAIN
                 Or ilProgettoCanna.Generatori(0).Tipo = GeneratoreCanne.E_TIPO.Caldaia_Cogenerativa_Chiusa
             clsCalcoloNG_TarMin_PresMax.ventilato = False
             clsCalcoloNG_TarMin_PresMax.condensazione = ilProgettoCanna.Generatori(0).Condensazione
-            clsCalcoloNG_TarMin_PresMax.umido = ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.Camino_Umido
+            clsCalcoloNG_TarMin_PresMax.umido = ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.UMIDO
             ' Both instances start with the flag True; only the sixth case sets it False.
             clsCalcoloNG_TarMin_PresMax.tiraggioMinimo_MassimaPressione = True
             clsCalcoloNG_TarMin_PresMin.tiraggioMinimo_MassimaPressione = True
@@ -280,7 +280,7 @@ Partial Public Class frmMAIN
             clsCalcoloNG_TarMin_PresMin.ariasoffiata = ilProgettoCanna.Generatori(0).Tipo = GeneratoreCanne.E_TIPO.Caldaia_Cogenerativa_Aperta _
                 Or ilProgettoCanna.Generatori(0).Tipo = GeneratoreCanne.E_TIPO.Caldaia_Cogenerativa_Chiusa
             clsCalcoloNG_TarMin_PresMin.ventilato = False
-            clsCalcoloNG_TarMin_PresMin.umido = ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.Camino_Umido
+            clsCalcoloNG_TarMin_PresMin.umido = ilProgettoCanna.DatiAmbiente.FunzionamentoCamino = DatiAmbiente.E_TIPO_FUNZ_CAMINO.UMIDO
             clsCalcoloNG_TarMin_PresMin.condensazione = ilProgettoCanna.Generatori(0).Condensazione
             clsCalcoloNG_TarMin_PresMin.lf = ilProgettoCanna.Generatori(0).L
             clsCalcoloNG_TarMin_PresMin.h = ilProgettoCanna.Generatori(0).H
