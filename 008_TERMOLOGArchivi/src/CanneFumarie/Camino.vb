@@ -60,10 +60,6 @@ Public Class Camino
         <Description("Circolare")> CIRCOLARE
         <Description("Rettangolare")> RETTANGOLARE
         <Description("Ellittico")> ELLITTICO
-        ' members the CanneFumarie program (010) names
-        Ellittica = ELLITTICO
-        Rettangolare_classica = RETTANGOLARE
-        TONDO = CIRCOLARE
     End Enum
 
 
@@ -137,18 +133,6 @@ Public Class Camino
         <Description("Fibrocemento")> FIBROCEMENTO
         <Description("Muratura")> MURATURA
         <Description("Metallo corrugato")> METALLO_CORRUGATO
-        ' members the CanneFumarie program (010) names
-        Acciaio_inossidabile
-        Acciaio_zincato
-        AccialoSaldato = ACCIAIO_SALDATO
-        Acriplex = 13
-        Eternit
-        Gres_porcellana
-        Laterizio
-        Legno
-        MetalloCorrugato = METALLO_CORRUGATO
-        MetalloSaldato = METALLO_SALDATO
-        PVC = 18
     End Enum
 
 

@@ -48,20 +48,6 @@ Namespace CanneFumarie
             <Description("Fibrocemento")> FIBROCEMENTO
             <Description("Muratura")> MURATURA
             <Description("Metallo corrugato")> METALLO_CORRUGATO
-            ' members the CanneFumarie program (010) names
-            AccialoSaldato = ACCIAIO_SALDATO
-            CONC_MUFFOLE_RIVESTITE = 11
-            CONC_NORMALE
-            CTA
-            CTE
-            INOX
-            MEATALLICO_COIBENTATO_MG
-            MEATALLICO_COIBENTATO_MP
-            MetalloCorrugato = METALLO_CORRUGATO
-            MetalloSaldato = METALLO_SALDATO
-            NERO = 18
-            SENZA_MPG
-            SENZA_MPG_COND_0
         End Enum
 
 

@@ -128,7 +128,7 @@ Public Class DatiCanali_PerStampa
                     ' A material outside this list leaves mater empty, so the cell is written
                     ' blank rather than skipped.
                     Select Case Globale.ilProgettoCanna.Generatori(0).CanaleFumo.Materiale
-                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.AccialoSaldato
+                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.ACCIAIO_SALDATO
                             mater = "Acciaio saldato"
                         Case Archivi.CanneFumarie.Canale.E_MATERIALE.Alluminio
                             mater = "Alluminio"
@@ -140,9 +140,9 @@ Public Class DatiCanali_PerStampa
                             mater = "Fibrocemento"
                         Case Archivi.CanneFumarie.Canale.E_MATERIALE.Mattoni
                             mater = "Mattoni"
-                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.MetalloCorrugato
+                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.METALLO_CORRUGATO
                             mater = "Metallo corrugato"
-                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.MetalloSaldato
+                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.METALLO_SALDATO
                             mater = "Metallo saldato"
                         Case Archivi.CanneFumarie.Canale.E_MATERIALE.Muratura
                             mater = "Muratura"
@@ -217,7 +217,7 @@ Public Class DatiCanali_PerStampa
 
                     Dim mater As String = ""
                     Select Case Globale.ilProgettoCanna.Generatori(0).CanaleAria.Materiale
-                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.AccialoSaldato
+                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.ACCIAIO_SALDATO
                             mater = "Acciaio saldato"
                         Case Archivi.CanneFumarie.Canale.E_MATERIALE.Alluminio
                             mater = "Alluminio"
@@ -229,9 +229,9 @@ Public Class DatiCanali_PerStampa
                             mater = "Fibrocemento"
                         Case Archivi.CanneFumarie.Canale.E_MATERIALE.Mattoni
                             mater = "Mattoni"
-                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.MetalloCorrugato
+                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.METALLO_CORRUGATO
                             mater = "Metallo corrugato"
-                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.MetalloSaldato
+                        Case Archivi.CanneFumarie.Canale.E_MATERIALE.METALLO_SALDATO
                             mater = "Metallo saldato"
                         Case Archivi.CanneFumarie.Canale.E_MATERIALE.Muratura
                             mater = "Muratura"
@@ -283,7 +283,7 @@ Public Class DatiCanali_PerStampa
                     riga = riga + 1
                     Dim mater As String = ""
                     Select Case Globale.ilProgettoCanna.Generatori(0).CaminoFumo.Materiale
-                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.AccialoSaldato
+                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.ACCIAIO_SALDATO
                             mater = "Acciaio saldato"
                         Case Archivi.CanneFumarie.Camino.E_MATERIALE.Alluminio
                             mater = "Alluminio"
@@ -295,9 +295,9 @@ Public Class DatiCanali_PerStampa
                             mater = "Fibrocemento"
                         Case Archivi.CanneFumarie.Camino.E_MATERIALE.Mattoni
                             mater = "Mattoni"
-                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.MetalloCorrugato
+                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_CORRUGATO
                             mater = "Metallo corrugato"
-                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.MetalloSaldato
+                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_SALDATO
                             mater = "Metallo saldato"
                         Case Archivi.CanneFumarie.Camino.E_MATERIALE.Muratura
                             mater = "Muratura"
@@ -312,7 +312,7 @@ Public Class DatiCanali_PerStampa
                     Select Case Globale.ilProgettoCanna.Generatori(0).CaminoFumo.Forma
                         Case Archivi.CanneFumarie.Camino.E_FORMA.Circolare
                             StampaGenerica.ScriviCella_TabelleVariabili(newTX, tb2, riga, 2, "Circolare")
-                        Case Archivi.CanneFumarie.Camino.E_FORMA.Ellittica
+                        Case Archivi.CanneFumarie.Camino.E_FORMA.ELLITTICO
                             StampaGenerica.ScriviCella_TabelleVariabili(newTX, tb2, riga, 2, "Ellittica")
                         Case Archivi.CanneFumarie.Camino.E_FORMA.Rettangolare
                             StampaGenerica.ScriviCella_TabelleVariabili(newTX, tb2, riga, 2, "Rettangolare")
@@ -364,7 +364,7 @@ Public Class DatiCanali_PerStampa
 
                     Dim mater As String = ""
                     Select Case Globale.ilProgettoCanna.Generatori(0).CaminoAria.Materiale
-                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.AccialoSaldato
+                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.ACCIAIO_SALDATO
                             mater = "Acciaio saldato"
                         Case Archivi.CanneFumarie.Camino.E_MATERIALE.Alluminio
                             mater = "Alluminio"
@@ -376,9 +376,9 @@ Public Class DatiCanali_PerStampa
                             mater = "Fibrocemento"
                         Case Archivi.CanneFumarie.Camino.E_MATERIALE.Mattoni
                             mater = "Mattoni"
-                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.MetalloCorrugato
+                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_CORRUGATO
                             mater = "Metallo corrugato"
-                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.MetalloSaldato
+                        Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_SALDATO
                             mater = "Metallo saldato"
                         Case Archivi.CanneFumarie.Camino.E_MATERIALE.Muratura
                             mater = "Muratura"
@@ -392,7 +392,7 @@ Public Class DatiCanali_PerStampa
                     Select Case Globale.ilProgettoCanna.Generatori(0).CaminoAria.Forma
                         Case Archivi.CanneFumarie.Camino.E_FORMA.Circolare
                             StampaGenerica.ScriviCella_TabelleVariabili(newTX, tb4, riga_a, 2, "Circolare")
-                        Case Archivi.CanneFumarie.Camino.E_FORMA.Ellittica
+                        Case Archivi.CanneFumarie.Camino.E_FORMA.ELLITTICO
                             StampaGenerica.ScriviCella_TabelleVariabili(newTX, tb4, riga_a, 2, "Ellittica")
                         Case Archivi.CanneFumarie.Camino.E_FORMA.Rettangolare
                             StampaGenerica.ScriviCella_TabelleVariabili(newTX, tb4, riga_a, 2, "Rettangolare")
@@ -427,7 +427,7 @@ Public Class DatiCanali_PerStampa
                     If Globale.ilProgettoCanna.Generatori(0).Comignolo.Comignolo Then
                         Dim mater As String = ""
                         Select Case Globale.ilProgettoCanna.Generatori(0).Comignolo.Materiale
-                            Case Archivi.CanneFumarie.Camino.E_MATERIALE.AccialoSaldato
+                            Case Archivi.CanneFumarie.Camino.E_MATERIALE.ACCIAIO_SALDATO
                                 mater = "Acciaio saldato"
                             Case Archivi.CanneFumarie.Camino.E_MATERIALE.Alluminio
                                 mater = "Alluminio"
@@ -439,9 +439,9 @@ Public Class DatiCanali_PerStampa
                                 mater = "Fibrocemento"
                             Case Archivi.CanneFumarie.Camino.E_MATERIALE.Mattoni
                                 mater = "Mattoni"
-                            Case Archivi.CanneFumarie.Camino.E_MATERIALE.MetalloCorrugato
+                            Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_CORRUGATO
                                 mater = "Metallo corrugato"
-                            Case Archivi.CanneFumarie.Camino.E_MATERIALE.MetalloSaldato
+                            Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_SALDATO
                                 mater = "Metallo saldato"
                             Case Archivi.CanneFumarie.Camino.E_MATERIALE.Muratura
                                 mater = "Muratura"

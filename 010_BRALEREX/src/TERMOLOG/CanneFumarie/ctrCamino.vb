@@ -236,7 +236,7 @@ Public Class ctrCamino
                 ' wall on both sides. For example, 20 with Sp = 2 gives 24.
                 Camino.diametroIdraulicoInterno = Camino.Diametro
                 Camino.diametroIdraulicoEsterno = Camino.Diametro + 2 * Camino.Sp
-            Case Archivi.CanneFumarie.Camino.E_FORMA.Rettangolare_classica
+            Case Archivi.CanneFumarie.Camino.E_FORMA.RETTANGOLARE
                 D1 = Camino.Diametro
                 D2 = Camino.Angolo
                 ' Rectangular hydraulic diameter 2ab / (a + b), with the angle field used as side
@@ -370,26 +370,22 @@ Public Class ctrCamino
     Private Sub cmbCamino_Materiale_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cmbCamino_Materiale.SelectedIndexChanged
         Modificato = True
         Select Case cmbCamino_Materiale.SelectedIndex
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Acciaio_inossidabile
+            Case Archivi.CanneFumarie.Camino.E_MATERIALE.ACCIAIO_SALDATO
                 txtCamino_r.Text = 1
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Acciaio_zincato
+            Case Archivi.CanneFumarie.Camino.E_MATERIALE.METALLO_SALDATO
                 txtCamino_r.Text = 1
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Acriplex
+            Case Archivi.CanneFumarie.Camino.E_MATERIALE.PLASTICA
                 txtCamino_r.Text = 1
             Case Archivi.CanneFumarie.Camino.E_MATERIALE.Alluminio
                 txtCamino_r.Text = 1
             Case Archivi.CanneFumarie.Camino.E_MATERIALE.Cemento
                 txtCamino_r.Text = 1.5
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Eternit
+            Case Archivi.CanneFumarie.Camino.E_MATERIALE.FIBROCEMENTO
                 txtCamino_r.Text = 5
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Gres_porcellana
+            Case Archivi.CanneFumarie.Camino.E_MATERIALE.CERAMICA
                 txtCamino_r.Text = 2
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Laterizio
+            Case Archivi.CanneFumarie.Camino.E_MATERIALE.MATTONI
                 txtCamino_r.Text = 3
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.Legno
-                txtCamino_r.Text = 5
-            Case Archivi.CanneFumarie.Camino.E_MATERIALE.PVC
-                txtCamino_r.Text = 5
         End Select
     End Sub
 #End Region

@@ -154,35 +154,15 @@ Public Class ctrComignolo
         ' Materials not listed here leave r unchanged. Modificato is still set, including when
         ' Mostra sets the index.
         Select Case Me.cmbComignolo_materiale.SelectedIndex
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.INOX
+            Case Archivi.CanneFumarie.Canale.E_MATERIALE.ACCIAIO_SALDATO
                 Me.txtComignolo_r.Text = 1
 
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.CTA
+            Case Archivi.CanneFumarie.Canale.E_MATERIALE.METALLO_SALDATO
                 Me.txtComignolo_r.Text = 1
 
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.CTE
-                Me.txtComignolo_r.Text = 1
-
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.NERO
-                Me.txtComignolo_r.Text = 1
-
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.CONC_NORMALE
+            Case Archivi.CanneFumarie.Canale.E_MATERIALE.CEMENTO
                 Me.txtComignolo_r.Text = 1.5
 
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.CONC_MUFFOLE_RIVESTITE
-                Me.txtComignolo_r.Text = 5
-
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.MEATALLICO_COIBENTATO_MP
-                Me.txtComignolo_r.Text = 2
-
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.MEATALLICO_COIBENTATO_MG
-                Me.txtComignolo_r.Text = 3
-
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.SENZA_MPG_COND_0
-                Me.txtComignolo_r.Text = 5
-
-            Case Archivi.CanneFumarie.Canale.E_MATERIALE.SENZA_MPG
-                Me.txtComignolo_r.Text = 5
         End Select
 
         Me.Modificato = True
@@ -196,7 +176,7 @@ Public Class ctrComignolo
         On Error Resume Next
         Me.Comignolo.Strati.Diametro = Me.Camino.Diametro
         ' Shape factor is 1 for round sections and 1.1 for every other shape.
-        Me.Comignolo.Strati.fattoreForma = IIf(Me.Camino.Forma = Archivi.CanneFumarie.Camino.E_FORMA.TONDO, 1, 1.1)
+        Me.Comignolo.Strati.fattoreForma = IIf(Me.Camino.Forma = Archivi.CanneFumarie.Camino.E_FORMA.CIRCOLARE, 1, 1.1)
 
         Dim myRres As New frmResistenzaTermica()
         myRres.Strati = Me.Comignolo.Strati
