@@ -538,15 +538,15 @@ Public Class ctrAlbero
         nGen.FullRowBackground = True
         ' Any generator type not listed falls back to the boiler image.
         Select Case Generatore.Tipo
-            Case GeneratoreCanne.E_TIPO.GRUPPO_ELETTROGENO
+            Case GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO
                 nGen.Image = My.Resources.gruppo_elettrogeno_16
-            Case GeneratoreCanne.E_TIPO.STUFA_PELLET
+            Case GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_STUFA_PELLET
                 nGen.Image = My.Resources.stufa_pellet_16
             Case GeneratoreCanne.E_TIPO.A_PAVIMENTO
                 nGen.Image = My.Resources.camino_16
-            Case GeneratoreCanne.E_TIPO.STUFA_GPL
+            Case GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_STUFA
                 nGen.Image = My.Resources.stufa_16
-            Case GeneratoreCanne.E_TIPO.TERMOCAMINO
+            Case GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_TERMOCAMINO_CHIUSO
                 nGen.Image = My.Resources.termocamino_16
             Case Else
                 nGen.Image = My.Resources.caldaia_16

@@ -787,9 +787,9 @@ Public Class ctrGeneratoreSingolo
         txtModello.Text = G.Modello
         Select Case G.SistemaGenerazione
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.ARIA_A_VENTILAZIONE_ASSISTITA
-                cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_B
+                cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_TIPOB
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.ARIA_A_TIRAGGIO_FORZATO
-                cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_C
+                cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_TIPOC_COASSIALE
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.ARIA_A_TIRAGGIO_NATURALE
                 cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_D
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.INVOLUCRO_STAGNO

@@ -45,13 +45,13 @@ Partial Public Class frmMAIN
         Dim ii As Integer = 0
 
         Select Case ilProgettoCanna.Generatori.Item(0).Tipo
-            Case GeneratoreCanne.E_TIPO.CAMINETTO
+            Case GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO
                 Dim dd As New DatiGenerali_PerStampa(FolderTemp, CtrDatiGenerali1, DatiGenerali_PerStampa.e_tipo.CAMINETTO, ii.ToString)
                 dd.Stampa()
                 lista.Add(dd.nomeFileFinale) : listaSEZIONE.Add(0)
                 dd = Nothing
 
-            Case GeneratoreCanne.E_TIPO.MOTORE
+            Case GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO
                 Dim dd As New DatiGenerali_PerStampa(FolderTemp, CtrDatiGenerali1, DatiGenerali_PerStampa.e_tipo.MOTORE, ii.ToString)
                 dd.Stampa()
                 lista.Add(dd.nomeFileFinale) : listaSEZIONE.Add(0)
@@ -89,7 +89,7 @@ Partial Public Class frmMAIN
                 Case GeneratoreCanne.E_TIPO.FORZATO_PRESSOFUSIONE, _
                     GeneratoreCanne.E_TIPO.FORZATO_GAS, _
                         GeneratoreCanne.E_TIPO.CONDENSAZIONE _
-                            , GeneratoreCanne.E_TIPO.MOTORE
+                            , GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO
 
                     'MODULATE O NO?
 
@@ -114,7 +114,7 @@ Partial Public Class frmMAIN
                         lista.Add(c4.nomeFileFinale) : listaSEZIONE.Add(1)
                         c4 = Nothing
                     Else
-                        If ilProgettoCanna.Generatori.Item(0).Tipo = GeneratoreCanne.E_TIPO.CAMINETTO Then
+                        If ilProgettoCanna.Generatori.Item(0).Tipo = GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO Then
                             Dim c4 As New RelazioneCamino_PerStampa(FolderTemp, risultati, CtrDatiGenerali1, ii.ToString)
                             c4.Stampa()
                             lista.Add(c4.nomeFileFinale) : listaSEZIONE.Add(1)
@@ -268,12 +268,12 @@ Partial Public Class frmMAIN
                 Me.CtrGeneratoreSingolo1.Visible = False
 
                 Select Case nodo.Tipo
-                    Case GeneratoreCanne.E_TIPO.CAMINETTO
+                    Case GeneratoreCanne.E_TIPO.TIRAGGIO_NATURALE_CAMINETTO_APERTO
                         Me.CtrGeneratoreCamino1.Generatore = nodo
                         Me.CtrGeneratoreCamino1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.DEPRESSIONE
                         Me.CtrGeneratoreCamino1.New_Load()
                         Me.CtrGeneratoreCamino1.Visible = True
-                    Case GeneratoreCanne.E_TIPO.MOTORE
+                    Case GeneratoreCanne.E_TIPO.TIRAGGIO_FORZATO_GRUPPO_ELETTROGENO
                         Me.CtrGeneratoreSingolo1.Generatore = nodo
                         Me.CtrGeneratoreSingolo1.Depressione = ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.DEPRESSIONE
                         Me.CtrGeneratoreSingolo1.New_Load()

@@ -57,7 +57,6 @@ Public Class GeneratoreCanne
         <Description("Caldaia con uscita coassiale a tiraggio naturale")> TIRAGGIO_NATURALE_COASSIALE
         ' members the CanneFumarie program (010) names
         A_PAVIMENTO
-        CAMINETTO
         COGENERAZIONE
         CONDENSAZIONE
         Caldaia_A_Condensazione
@@ -70,17 +69,10 @@ Public Class GeneratoreCanne
         FORZATO_PRESSOFUSIONE
         FORZATO_TEMP_ALTA
         FORZATO_TEMP_MEDIA
-        GRUPPO_ELETTROGENO
-        MOTORE
         SCALDAACQUA_ISTANTANEO
-        STUFA_GPL
-        STUFA_PELLET
-        TERMOCAMINO
         Tipo_A0
         Tipo_A7
-        Tipo_B
         Tipo_B_PF
-        Tipo_C
         Tipo_D
         Ventilato
     End Enum
