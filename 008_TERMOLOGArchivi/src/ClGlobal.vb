@@ -54,7 +54,6 @@ Public Class ClGlobal
         ASHRAE11300 = 24
         _0_Verifica = 25
         CONSUMI_GLOBALI = 26
-        INIZIALIZZA = 27
         SOLO_ED_RIFERIMENTO = 28
         SOLO_ED_PROGETTO = 29
         INVOLUCRO_2013 = 30
@@ -70,7 +69,6 @@ Public Class ClGlobal
         PianoManutenzione = 40
         immobile_ambiente = 41
         Tutto = 42
-        CERT_AMB = 43
         CALCOLO_DI_VERIFICA = 44
         CALCOLO_DI_PROGETTO = 45
         CERTIFICAZIONE_ENERGETICA_CLIMA = 46

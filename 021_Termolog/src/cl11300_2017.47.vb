@@ -45,16 +45,16 @@ Partial Public Class cl11300_2017
         End If
 
         'se non sono in certif. mi basta quello che ho ottenuto finora per l'involucro
-        If CosaCalcolo = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
+        If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
             'carico lo scenario
-            Dim calcoloInvolucro_Scenario As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, Me.progettoCorrente, Me.folderTemp, Edificio.out_Certificazione_2013.GUID_Certificazione, Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            Dim calcoloInvolucro_Scenario As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, Me.progettoCorrente, Me.folderTemp, Edificio.out_Certificazione_2013.GUID_Certificazione, Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             ' Only in certification mode are the scenario and building envelopes loaded and the
             ' legal limit values applied. In other modes the envelope results computed so far are
             ' enough.
             calcoloInvolucro_Scenario.CaricaDaXML()
 
             'carico l'edificio
-            Dim calcoloInvolucro_Edificio As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, Me.progettoCorrente, Me.folderTemp, Edificio.out_Certificazione_2013.GUID_Certificazione, Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            Dim calcoloInvolucro_Edificio As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Edificio, Me.progettoCorrente, Me.folderTemp, Edificio.out_Certificazione_2013.GUID_Certificazione, Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             calcoloInvolucro_Edificio.CaricaDaXML()
 
             Epix5_ValoriFinaliLimite_CERTIFICAZIONE_Legge90(Edificio.out_Certificazione_2013, calcoloInvolucro_Edificio, calcoloInvolucro_Scenario, "")
@@ -80,13 +80,13 @@ Partial Public Class cl11300_2017
         On Error Resume Next
 
         'carico lo scenario
-        Dim calcoloInvolucro_Scenario As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, Me.progettoCorrente, Me.folderTemp, "", Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        Dim calcoloInvolucro_Scenario As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, Me.progettoCorrente, Me.folderTemp, "", Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         ' Both envelopes are loaded once before the loop and shared by every unit. An empty GUID
         ' is passed here, whereas the centralised path passes the building's certification GUID.
         calcoloInvolucro_Scenario.CaricaDaXML()
 
         'carico l'edificio
-        Dim calcoloInvolucro_Edificio As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, Me.progettoCorrente, Me.folderTemp, "", Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        Dim calcoloInvolucro_Edificio As New clSalvataggio_Involucro_2013(E_QUANTO_CALCOLO.Tutto, E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Edificio, Me.progettoCorrente, Me.folderTemp, "", Me.StoCalcolandoScenario_Migliorato, Me.StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         calcoloInvolucro_Edificio.CaricaDaXML()
 
         For Each UI As Archivi.Edificio.UnitàImmobiliare In Me.Edificio.UnitàImmobiliari
@@ -118,7 +118,7 @@ Partial Public Class cl11300_2017
             End If
 
             'se non sono in certif. mi basta quello che ho ottenuto finora per l'involucro
-            If CosaCalcolo <> E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
+            If CosaCalcolo <> E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                 ' Outside certification only the limit values are skipped, and the per-service
                 ' results above are already stored for this unit.
                 Continue For
@@ -200,7 +200,7 @@ Partial Public Class cl11300_2017
 
             ' Images are produced only in certification mode, after the unit's solar values are
             ' set.
-            If Me.CosaCalcolo = E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE Then
+            If Me.CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
                 Epix5_Certificazione_Immagini_Legge90(UI.out_Certificazione_2013, UI.Nome)
             End If
 

@@ -82,13 +82,13 @@ Partial Public Class cl11300_2017
 
             Dim outTEXT As New System.Text.StringBuilder
 
-            ' The limit record is loaded per unit from folderTemp by the unit GUID. It is only
-            ' read for the *_CER limit fields.
+            ' The limit record is loaded per unit from folderTemp by the unit GUID: the unit's record of
+            ' the certificate's reference-building pass, run first. It is only read for the *_CER limit fields.
             If CosaCalcolo = E_COSA_CALCOLO.Legge90_STATO_DI_FATTO Then
 
                 out_Certificazione = New clCertificazione_OUTPUT("", folderTemp, uiM.GUID, False, False,
                                                              StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI,
-                                                             GUID_SCENARIO_2013, E_COSA_CALCOLO.INIZIALIZZA, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+                                                             GUID_SCENARIO_2013, E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
                 out_Certificazione.CaricaDaXML()
 
             End If

@@ -19,14 +19,14 @@ Public Module clFunzioni_11300
     End Function
 
     ''' <summary>
-    ''' Calculation types other than CERT_AMB and Dlgs_199 get 0.
+    ''' Calculation types other than the certificate's reference building and Dlgs_199 get 0.
     ''' </summary>
     Public Function Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst(CosaCalcolo As TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO, singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO) As Single
 
         On Error Resume Next
 
         Select Case CosaCalcolo
-            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.CERT_AMB
+            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_fp_nren_lst(singoloServizio)
             Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Legge90_EDIFICIO_RIFERIMENTO_fp_nren_lst = Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199_fp_nren_lst(singoloServizio)
@@ -273,7 +273,7 @@ Public Module clFunzioni_11300
 
 #Region "Gen 5 "
     ''' <summary>
-    ''' Calculation types other than CERT_AMB and Dlgs_199 get 0.
+    ''' Calculation types other than the certificate's reference building and Dlgs_199 get 0.
     ''' </summary>
     Public Function Legge90_EDIFICIO_RIFERIMENTO_Eta_gn(CosaCalcolo As TERMOLOG.Archivi.ClGlobal.E_COSA_CALCOLO, singoloServizio As TERMOLOG.Archivi.clDati.E_SINGOLO_SERVIZIO) As Single
 
@@ -282,7 +282,7 @@ Public Module clFunzioni_11300
         On Error Resume Next
 
         Select Case CosaCalcolo
-            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.CERT_AMB
+            Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE_Eta_gn(singoloServizio)
             Case Is = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 Legge90_EDIFICIO_RIFERIMENTO_Eta_gn = Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199_Eta_gn(singoloServizio)

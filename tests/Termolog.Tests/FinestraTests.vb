@@ -46,7 +46,7 @@ Public Class FinestraTests
     ' through the window a heated zone (Zone tab's "new zone"), a room in it ("new room"), a precalculated wall of the
     ' report (the Structures tab's wall, saved by its window behind the demo check) and the wall put in the room from
     ' the envelope table (the insert-structure dialog's OK, then the row the table adds and its save).
-    Private Shared Function NuovoProgettoConParete(ByRef idParete As Integer) As Termolog.frmTermolog
+    Private Shared Function NuovoProgettoConParete(ByRef idParete As Integer, Optional u As Double = 0.5) As Termolog.frmTermolog
         Dim vuota = Programma.Nome_dbRelazioneVuota
         Directory.CreateDirectory(Path.GetDirectoryName(vuota))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
@@ -74,7 +74,7 @@ Public Class FinestraTests
         Using p = CType(Activator.CreateInstance(finestra, New Object() {0L, False, f, False, tabella, Termolog.frmTermolog.E_QUALE_STRUTTURA.E_PARETE, -1, ""}), Form)
             p.Show()
             Campo(p, "txtNome").Text = "Muratura"
-            Digita(p, ("txtSpessore", 300), ("txtValore", 0.5))
+            Digita(p, ("txtSpessore", 300), ("txtValore", u))
             Assert.True(CBool(Esegui(p, "Struttura_Registra")))
             idParete = CInt(Campo(p, "IDStruttura"))
         End Using
@@ -113,6 +113,62 @@ Public Class FinestraTests
         Assert.Equal(0.5, CDbl(disp.U), 3)
     End Sub
 
+    Private Shared ReadOnly TeMensili As Double() = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
+
+    ' The project above (its wall's U given) calculated as the test below describes, in the user's it-IT culture.
+    Private Shared Function Calcolato(u As Double, Optional acs As Boolean = True) As Termolog.frmTermolog
+        Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim f = NuovoProgettoConParete(0, u)
+        ' S/V from the envelope: the general-data panel's automatic box, ticked (cleared first: the window may have shown a project before).
+        Dim sv = Campo(Campo(f, "ctrHOME_datiGenerali1"), "chkS_Automatico")
+        sv.Checked = False : sv.Checked = True
+        Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = ClGlobal.prog.Comune, .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
+            .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15), .N_GG_Riscaldamento = 166}
+        For m = 0 To 11
+            roma.Temperatura_MediaMensile_2013(m) = TeMensili(m)
+            roma.Irradiazione_Diretta_H_2013(m) = {4, 5, 8, 11, 14, 16, 17, 15, 11, 7, 4, 3}(m)
+            roma.Irradiazione_Diffusa_H_2013(m) = {3, 4, 5, 6, 7, 7, 7, 6, 5, 4, 3, 2}(m)
+            roma.Pe_2013(m) = 500 + 80 * m
+            roma.DeltaTheta_2013(m) = 8
+        Next
+        Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
+        TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
+        ' The boiler's fuel entered in the fuel archive by its editor's save (behind the editor's demo check).
+        Using comb As New frm_Combustibili(0, ClGlobal.prog)
+            Campo(comb, "txtNome").Text = "Metano"
+            Campo(comb, "cmbCategoria").SelectedIndex = 0
+            Campo(comb, "cmbUMPotereCalorificoInf").SelectedIndex = 0
+            Campo(comb, "txtPotereCalorificoInf").Text = "9,5"
+            Campo(comb, "chkGeneratoreGas_CombustibileFossile").Checked = True
+            Assert.True(CBool(Esegui(comb, "Registra")))
+        End Using
+        Using impianto As New Termolog.frmSI_NuovoConGeneratore
+            impianto.Show()
+            Campo(impianto, "chkRisc").Checked = True
+            Campo(impianto, "chkIdro").Checked = True
+            Campo(impianto, "chkACS").Checked = acs
+            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
+            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            If acs Then
+                Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            End If
+            Assert.Equal(DialogResult.OK, impianto.DialogResult)
+        End Using
+        ' The new building's default heating system deleted on the heating tab, confirmed with its generation system.
+        Dim predefinito = ClGlobal.edificio.SistemiImpiantistici_H(0), ct = ""
+        predefinito.Utilizzato_Da_Qualche_CT(ClGlobal.edificio, ct)
+        Esegui(f, "SI_EliminaCentrali", ct)
+        Esegui(f, "SI_Elimina", predefinito.GUID, clDati.E_SINGOLO_SERVIZIO.H)
+        Esegui(f, "Controlli_Istanzia_RISULTATI", True)
+        Dim risultati = Campo(f, "CtrHOME_Risultati1")
+        Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
+        Return f
+    End Function
+
     ' The UNI/TS 11300 calculation the calculation tab's button runs behind its demo check (Calcolo_2014_Legge90: reference
     ' and actual building passes) on the project above, as an Italian user (regional settings it-IT) gets there: the
     ' new project's municipality (from the user's options) entered in the archive with the monthly climate data the user
@@ -129,53 +185,8 @@ Public Class FinestraTests
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         Try
-            Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
-            Directory.CreateDirectory(Path.GetDirectoryName(db))
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
-            Dim f = NuovoProgettoConParete(0)
-            ' S/V from the envelope: the general-data panel's automatic box, ticked.
-            Campo(Campo(f, "ctrHOME_datiGenerali1"), "chkS_Automatico").Checked = True
-            Dim te = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
-            Dim roma As New TERMOLOG.Archivi.Elementi.Comune With {.Nome = ClGlobal.prog.Comune, .Nazione = "Italia", .ZonaClimatica_INDICE = 3, .GradiGiorno = 2400,
-                .LatitudineG = 41, .LatitudineM = 54, .LongitudineG = 12, .LongitudineM = 29, .DataInizio = New Date(2010, 11, 1), .DataFine = New Date(2010, 4, 15), .N_GG_Riscaldamento = 166}
-            For m = 0 To 11
-                roma.Temperatura_MediaMensile_2013(m) = te(m)
-                roma.Irradiazione_Diretta_H_2013(m) = {4, 5, 8, 11, 14, 16, 17, 15, 11, 7, 4, 3}(m)
-                roma.Irradiazione_Diffusa_H_2013(m) = {3, 4, 5, 6, 7, 7, 7, 6, 5, 4, 3, 2}(m)
-                roma.Pe_2013(m) = 500 + 80 * m
-                roma.DeltaTheta_2013(m) = 8
-            Next
-            Assert.True(roma.WriteOnDBSqlCE(Programma.Nome_db))
-            TERMOLOG.Archivi.Elementi.Comune.CopiaComune_DaArchivioaRelazione(ClGlobal.folderTemp, ClGlobal.prog.Comune)
-            ' The boiler's fuel entered in the fuel archive by its editor's save (behind the editor's demo check).
-            Using comb As New frm_Combustibili(0, ClGlobal.prog)
-                Campo(comb, "txtNome").Text = "Metano"
-                Campo(comb, "cmbCategoria").SelectedIndex = 0
-                Campo(comb, "cmbUMPotereCalorificoInf").SelectedIndex = 0
-                Campo(comb, "txtPotereCalorificoInf").Text = "9,5"
-                Campo(comb, "chkGeneratoreGas_CombustibileFossile").Checked = True
-                Assert.True(CBool(Esegui(comb, "Registra")))
-            End Using
-            Using impianto As New Termolog.frmSI_NuovoConGeneratore
-                impianto.Show()
-                Campo(impianto, "chkRisc").Checked = True
-                Campo(impianto, "chkIdro").Checked = True
-                Campo(impianto, "chkACS").Checked = True
-                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-                Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
-                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-                Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
-                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-                Assert.Equal(DialogResult.OK, impianto.DialogResult)
-            End Using
-            ' The new building's default heating system deleted on the heating tab, confirmed with its generation system.
-            Dim predefinito = ClGlobal.edificio.SistemiImpiantistici_H(0), ct = ""
-            predefinito.Utilizzato_Da_Qualche_CT(ClGlobal.edificio, ct)
-            Esegui(f, "SI_EliminaCentrali", ct)
-            Esegui(f, "SI_Elimina", predefinito.GUID, clDati.E_SINGOLO_SERVIZIO.H)
-            Esegui(f, "Controlli_Istanzia_RISULTATI", True)
-            Dim risultati = Campo(f, "CtrHOME_Risultati1")
-            Esegui(f, "CtrHOME_Risultati_Calcolo_2014_Legge90", risultati.getlblTitolo, risultati.getProgressBar1, risultati.getlblStato, False, False)
+            Dim te = TeMensili
+            Dim f = Calcolato(0.5)
 
             Assert.Equal(te, ClGlobal.prog.Comune_Temperatura_MediaMensile_CALCOLO)
             Dim problemi As New clGestioneProblematicheCalcolo
@@ -212,6 +223,37 @@ Public Class FinestraTests
             Dim classificazione = XDocument.Load(xml).Root.Element("prestazioneGlobale").Element("prestazioneEnergeticaGlobale").Element("classificazione")
             Assert.Equal(Math.Round(cert.Ep_gl_nren, 2), Val(classificazione.Element("epglnren").Value), 2)
             Assert.Empty(testi)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    ' The APE's class as the print's XML export writes it after that calculation: the unit's EPgl,nren against the limit of
+    ' the certificate's reference building (the calculation's first pass), in the plate's steps (A4 up to 0.4 x the limit ...
+    ' F up to 3.5 x, G above). A well-insulated wall and a poorly insulated one give two classes. Heating only: without a box
+    ' for the zone's hot-water delivery temperature, the hot water's need comes out below zero.
+    <Fact> Sub APE_classe_dal_limite_dell_edificio_di_riferimento()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Dim classi As New List(Of String)
+            For Each u In {0.2, 3.0}
+                Calcolato(u, False)
+                Dim oCosa As ClGlobal.E_COSA_CALCOLO
+                ClGlobal.OutputXML_IMPIANTO_ParametriDefault(oCosa)
+                Dim ua = ClGlobal.edificio.UnitàImmobiliari(0)
+                Dim cert As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ua.GUID, False, False, False, False, "", oCosa, False)
+                cert.CaricaDaXML()
+                ' the limit taken over, the unit's envelope index (EPH,nd, from the envelope saved by the pass) kept
+                Assert.True(cert.Ep_gl_Limite_nren_CER > 0 AndAlso cert.Ep_invol_H > 0)
+                Dim xml = Path.Combine(ClGlobal.folderTemp, "APE.xml")
+                Call New Termolog.Elementi.Attestato(ua.GUID, Nothing, ClGlobal.folderTemp, frmTermolog.E_QUALE_STAMPA.SINTESI, False, "").EsportaCertificatoXML(xml, ClGlobal.prog, ua)
+                Dim classe = XDocument.Load(xml).Root.Element("prestazioneGlobale").Element("prestazioneEnergeticaGlobale").Element("classificazione").Element("classeEnergetica").Value
+                Dim i = Array.FindIndex({0.4, 0.6, 0.8, 1, 1.2, 1.5, 2, 2.6, 3.5}, Function(k) cert.Ep_gl_nren <= k * cert.Ep_gl_Limite_nren_CER)
+                Assert.Equal(If(i < 0, "G", {"A4", "A3", "A2", "A1", "B", "C", "D", "E", "F"}(i)), classe)
+                classi.Add(classe)
+            Next
+            Assert.NotEqual(classi(0), classi(1))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = cultura
         End Try
