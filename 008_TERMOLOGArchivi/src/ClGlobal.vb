@@ -132,7 +132,7 @@ Public Class ClGlobal
         ZNRDanno = 17
         ZNRDissipazione = 18
         ZNRSolare = 19
-        ' orientations named by part 024 (PDC)
+        ' orientations named by part 021
         EST = 20
         NORD = 21
         OVEST = 22

@@ -1264,10 +1264,11 @@ Public Class ctrStrutture
         End If
 
         ' The archive button is centred in the top-left header cell and shows on any movement over
-        ' the grid.
+        ' the grid, in front of it (as the other grids' archive buttons).
         btnHoverArchivio.Left = CInt(foglio.Left + foglio.ColWidths(0) / 2 - btnHoverArchivio.Width / 2)
         btnHoverArchivio.Top = CInt(foglio.Top + foglio.RowHeights(0) / 2 - btnHoverArchivio.Height / 2)
         btnHoverArchivio.Visible = True
+        btnHoverArchivio.BringToFront()
 
     End Sub
 

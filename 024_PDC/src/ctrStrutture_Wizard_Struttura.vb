@@ -43,14 +43,14 @@ Public Class ctrStrutture_Wizard_Struttura
 
         PanelVerso.Enabled = False
 
-        ' Index 0 is the empty "no orientation" entry. Indices 1 to 5 must keep this order,
+        ' Index 0 is the empty "no verso" entry. Indices 1 to 5 must keep this order,
         ' because InitCmbVersoe and GetVerso rely on the same numbers.
         Dim lEls() As String = {String.Empty, _
-                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.EST), _
-                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.NORD), _
-                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.OVEST), _
-                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.SUD), _
-                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.ORIZZONTALE)}
+                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.ESTERNO), _
+                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.TERRENO), _
+                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE), _
+                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO), _
+                                Archivi.ClGlobal.VERSO_DaEnumAStringa(Archivi.ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA)}
         cmbVerso1.Items.AddRange(lEls)
         cmbVerso2.Items.AddRange(lEls)
         cmbVerso3.Items.AddRange(lEls)
@@ -71,19 +71,19 @@ Public Class ctrStrutture_Wizard_Struttura
         On Error Resume Next
         Dim lst As New List(Of Integer)
 
-        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.EST) Then
+        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.ESTERNO) Then
             lst.Add(1)
         End If
-        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.NORD) Then
+        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.TERRENO) Then
             lst.Add(2)
         End If
-        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.OVEST) Then
+        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE) Then
             lst.Add(3)
         End If
-        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.SUD) Then
+        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO) Then
             lst.Add(4)
         End If
-        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.ORIZZONTALE) Then
+        If Not Archivi.Elementi.clWizardStrutture_Opaca.PermetteVerso(codice, Archivi.ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA) Then
             lst.Add(5)
         End If
 
@@ -149,7 +149,7 @@ Public Class ctrStrutture_Wizard_Struttura
 #End Region
 
     ''' <summary>
-    ''' Returns True when the structure is unselected or has at least one orientation. Otherwise the
+    ''' Returns True when the structure is unselected or has at least one verso. Otherwise the
     ''' user is asked whether to go on.
     ''' </summary>
     Public Function Controlla() As Boolean
@@ -197,8 +197,8 @@ Public Class ctrStrutture_Wizard_Struttura
             Dim lstSelezionati As New List(Of String)
             Dim appo As String = String.Empty
             If cmbVerso1.SelectedIndex > 0 Then
-                ' The key combines the orientation index with the thickness at one decimal, for
-                ' example "2|300.0". Rows repeating an orientation and thickness already taken add
+                ' The key combines the verso index with the thickness at one decimal, for
+                ' example "2|300.0". Rows repeating an verso and thickness already taken add
                 ' no second copy.
                 appo = cmbVerso1.SelectedIndex & "|" & txtS1.Value.ToString("N1")
                 If Not lstSelezionati.Contains(appo) Then
@@ -261,21 +261,21 @@ Public Class ctrStrutture_Wizard_Struttura
         If Not cmb Is Nothing Then
             Select Case cmb.SelectedIndex
                 Case 1
-                    Return Archivi.ClGlobal.E_VERSO.EST
+                    Return Archivi.ClGlobal.E_VERSO.ESTERNO
                 Case 2
-                    Return Archivi.ClGlobal.E_VERSO.NORD
+                    Return Archivi.ClGlobal.E_VERSO.TERRENO
                 Case 3
-                    Return Archivi.ClGlobal.E_VERSO.OVEST
+                    Return Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
                 Case 4
-                    Return Archivi.ClGlobal.E_VERSO.SUD
+                    Return Archivi.ClGlobal.E_VERSO.EDIFICIO_CONFINANTE_RISCALDATO
                 Case 5
-                    Return Archivi.ClGlobal.E_VERSO.ORIZZONTALE
+                    Return Archivi.ClGlobal.E_VERSO.LOCALE_INTERNO_ALLA_ZONA
             End Select
         End If
 
         ' Also returned for index 0 or a missing combo. Callers only pass combos with an index
         ' above 0.
-        Return Archivi.ClGlobal.E_VERSO.EST
+        Return Archivi.ClGlobal.E_VERSO.ESTERNO
     End Function
 
     Private Function GetSpessore(ByVal txt As NumericUpDown) As Single
@@ -347,7 +347,7 @@ Public Class ctrStrutture_Wizard_Struttura
             If cmbVerso1.SelectedIndex > 0 Then
                 Exit Sub
             End If
-            ' Picks the first enabled orientation, skipping the empty entry. If every orientation
+            ' Picks the first enabled verso, skipping the empty entry. If every verso
             ' is disabled, nothing is selected.
             For i As Integer = 1 To cmbVerso1.Items.Count - 1
                 If cmbVerso1.DisabledItems.Contains(i) Then

@@ -386,7 +386,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         ' Shows the model: columns (hidden ones not), rows with their heights, the controls cells hold over their rows.
         Private Sub ShowModel()
             If updating > 0 Then Return
-            MyBase.RowCount = 0
+            ' the rows shown stay, with the current cell and the edit in it, as the real grid keeps them, unless the columns change
+            If ColumnCount <> Model.ColCount Then MyBase.RowCount = 0
             ColumnCount = Model.ColCount
             For c As Integer = 1 To Model.ColCount
                 Columns(c - 1).HeaderText = Model(0, c).Text
@@ -409,6 +410,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             For Each k As System.Windows.Forms.Control In Controls.OfType(Of System.Windows.Forms.Control).ToList()
                 If k.GetType().Assembly IsNot GetType(System.Windows.Forms.Control).Assembly AndAlso Not hosted.Contains(k) Then Controls.Remove(k)
             Next
+            Invalidate()
         End Sub
 
         Protected Overrides Sub OnCellValueNeeded(e As System.Windows.Forms.DataGridViewCellValueEventArgs)

@@ -262,4 +262,39 @@ Public Class PDCTests
             Assert.False(avanti.Visible)
         End Using
     End Sub
+
+    ' The structures wizard's wall page: a wall checked gets the first side it may lose heat to (outside), so the wizard
+    ' makes it with that side (all the sides were greyed out and no wall could be made).
+    <Fact>
+    Public Sub WizardStruttureParetiVersoEsterno()
+        Using pagina As New ctrStrutture_Wizard_Struttura
+            pagina.New_Load(TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CreaOpaca(TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CODICE_STRUTTURA.CV_28))
+            pagina.Selezionata = True
+            Dim parete = Assert.Single(pagina.GetStruttureSelezionate())
+            Assert.Equal("Esterno", TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(parete.Verso))
+        End Using
+    End Sub
+
+    ' The wizard's windows page: width and height typed into the grid's row, one after the other as a user tabs on (each
+    ' edit's end renames the rows between BeginUpdate and EndUpdate), make one window of that size.
+    <Fact>
+    Public Sub WizardStruttureSerramentoDallaGriglia()
+        Using f As New Form With {.Width = 1100, .Height = 600}
+            Dim pagina As New ctrStrutture_Wizard_Serramenti With {.Dock = DockStyle.Fill}
+            f.Controls.Add(pagina)
+            f.Show()
+            pagina.New_Load(New List(Of TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CODICE_STRUTTURA) From {TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CODICE_STRUTTURA.SER_07})
+            Dim griglia = DirectCast(pagina.Controls.Find("gridFinestre", True).Single(), DataGridView)
+            For Each cella In {Tuple.Create(1, "120"), Tuple.Create(2, "140"), Tuple.Create(3, "")}
+                griglia.CurrentCell = griglia.Rows(0).Cells(cella.Item1)
+                If cella.Item2 = "" Then Exit For
+                griglia.BeginEdit(True)
+                griglia.EditingControl.Text = cella.Item2
+            Next
+            Dim finestra = Assert.Single(pagina.GetStruttureSelezionate())
+            Assert.Equal(120.0, finestra.Larghezza)
+            Assert.Equal(140.0, finestra.Altezza)
+            Assert.Equal("SER.07 [120x140]", finestra.Nome)
+        End Using
+    End Sub
 End Class

@@ -121,8 +121,8 @@ Public Class clWizardStrutture_Opaca
     End Property
     Public Shared ReadOnly Property TipoFromCodice(codice As CODICE_STRUTTURA) As Opaca.E_TIPO
         Get
-            ' Each range follows the enum's declaration order. Any code outside the five groups,
-            ' SER included, gives QUALSIASI.
+            ' Each range follows the enum's declaration order. Any code outside the six groups
+            ' gives QUALSIASI.
             Select Case codice
                 Case CODICE_STRUTTURA.CV_01 To CODICE_STRUTTURA.CV_29
                     Return Opaca.E_TIPO.PARETE
@@ -134,6 +134,8 @@ Public Class clWizardStrutture_Opaca
                     Return Opaca.E_TIPO.COPERTURA
                 Case CODICE_STRUTTURA.POR_01 To CODICE_STRUTTURA.POR_02
                     Return Opaca.E_TIPO.PORTA
+                Case CODICE_STRUTTURA.SER_01 To CODICE_STRUTTURA.SER_08
+                    Return Opaca.E_TIPO.VETRO
                 Case Else
                     Return Opaca.E_TIPO.QUALSIASI
             End Select
