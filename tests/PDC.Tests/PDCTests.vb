@@ -297,4 +297,26 @@ Public Class PDCTests
             Assert.Equal("SER.07 [120x140]", finestra.Nome)
         End Using
     End Sub
+
+    ' The envelope's structure list shows a window of the report database with its size, for a room to take (a window
+    ' had no geometry to read its size into, and the list stopped at it).
+    <Fact>
+    Public Sub ElencoStruttureMostraLaFinestraConLeMisure()
+        Dim rel = IO.Path.Combine(IO.Path.GetTempPath(), "pdc_" & Guid.NewGuid().ToString("N") & ".rel")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), rel, True)
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & rel)
+            cn.Open()
+            Using c = cn.CreateCommand()
+                c.CommandText = "INSERT INTO Finestre (DescrizioneS,Guid,Codice,Uw,Larghezza1,Altezza1,DoveDisperdo,DataModifica) VALUES ('SER.07 [120x140]','g1','SER.07',2,120,140,'Esterno','2026-01-01')"
+                c.ExecuteNonQuery()
+            End Using
+        End Using
+        Using selettore As New TERMOLOG.Archivi.ctrSelettoreStrutture With {.nomedb = rel}
+            selettore.New_Load()
+            Dim albero = DirectCast(selettore.Controls.Find("AdvTree1", True).Single(), DevComponents.AdvTree.AdvTree)
+            Dim finestra = albero.Nodes(5).Nodes(0).Nodes(0)
+            Assert.Equal("SER.07 [120x140]", finestra.Text)
+            Assert.Equal("120x140", finestra.Cells(1).Text)
+        End Using
+    End Sub
 End Class

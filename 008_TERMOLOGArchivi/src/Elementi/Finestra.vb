@@ -11,8 +11,8 @@ Partial Public Class Finestra
 
     Private Property foldertemp As String
 
-    Public primoGeometria As GEOMETRIA
-    Public secondoGeometria As GEOMETRIA
+    Public primoGeometria As New GEOMETRIA
+    Public secondoGeometria As New GEOMETRIA
     Public primoTelaio As TELAIO
     Public secondoTelaio As TELAIO
     Public primoVetro As VETRO
@@ -440,7 +440,7 @@ Partial Public Class Finestra
 
     ''' <summary>
     ''' Glass plus frame area of the first geometry, as a Single. For example, Ag 1.2 and Af 0.3
-    ''' give 1.5. This throws if primoGeometria is Nothing.
+    ''' give 1.5.
     ''' </summary>
     Public ReadOnly Property AW1() As Single
         Get
@@ -448,7 +448,7 @@ Partial Public Class Finestra
         End Get
     End Property
     ''' <summary>
-    ''' Same sum for the second geometry. This throws if secondoGeometria is Nothing.
+    ''' Same sum for the second geometry.
     ''' </summary>
     Public ReadOnly Property AW2() As Single
         Get
