@@ -104,11 +104,22 @@ Namespace DevComponents.DotNetBar
                 MyBase.OnPaint(e)
                 Exit Sub
             End If
-            Dim testo = System.Text.RegularExpressions.Regex.Replace(Text.Replace(vbCr, "").Replace(vbLf, " "), "<br\s*/?>", vbLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-            testo = System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", ""))
+            Dim testo = TestoMarkup()
             e.Graphics.Clear(BackColor)
             System.Windows.Forms.TextRenderer.DrawText(e.Graphics, testo, Font, ClientRectangle, ForeColor,
                 System.Windows.Forms.TextFormatFlags.WordBreak Or If(TextAlign = System.Drawing.ContentAlignment.MiddleCenter, System.Windows.Forms.TextFormatFlags.HorizontalCenter, System.Windows.Forms.TextFormatFlags.Left))
         End Sub
+
+        Private Function TestoMarkup() As String
+            Dim testo = System.Text.RegularExpressions.Regex.Replace(Text.Replace(vbCr, "").Replace(vbLf, " "), "<br\s*/?>", vbLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Return System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", ""))
+        End Function
+
+        ' A label sized to its text (AutoSize) takes the size of the words a markup text shows, line by line.
+        Public Overrides Function GetPreferredSize(proposedSize As System.Drawing.Size) As System.Drawing.Size
+            If Not If(Text, "").Contains("<") Then Return MyBase.GetPreferredSize(proposedSize)
+            Dim largo = If(proposedSize.Width > 1, proposedSize.Width - Padding.Horizontal, Integer.MaxValue)
+            Return System.Windows.Forms.TextRenderer.MeasureText(TestoMarkup(), Font, New System.Drawing.Size(largo, Integer.MaxValue), System.Windows.Forms.TextFormatFlags.WordBreak) + Padding.Size
+        End Function
     End Class
 End Namespace
