@@ -262,4 +262,61 @@ Public Class PDCTests
             Assert.False(avanti.Visible)
         End Using
     End Sub
+
+    ' The structures wizard's wall page: a wall checked gets the first side it may lose heat to (outside), so the wizard
+    ' makes it with that side (all the sides were greyed out and no wall could be made).
+    <Fact>
+    Public Sub WizardStruttureParetiVersoEsterno()
+        Using pagina As New ctrStrutture_Wizard_Struttura
+            pagina.New_Load(TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CreaOpaca(TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CODICE_STRUTTURA.CV_28))
+            pagina.Selezionata = True
+            Dim parete = Assert.Single(pagina.GetStruttureSelezionate())
+            Assert.Equal("Esterno", TERMOLOG.Archivi.ClGlobal.VERSO_DaEnumAStringa(parete.Verso))
+        End Using
+    End Sub
+
+    ' The wizard's windows page: width and height typed into the grid's row, one after the other as a user tabs on (each
+    ' edit's end renames the rows between BeginUpdate and EndUpdate), make one window of that size.
+    <Fact>
+    Public Sub WizardStruttureSerramentoDallaGriglia()
+        Using f As New Form With {.Width = 1100, .Height = 600}
+            Dim pagina As New ctrStrutture_Wizard_Serramenti With {.Dock = DockStyle.Fill}
+            f.Controls.Add(pagina)
+            f.Show()
+            pagina.New_Load(New List(Of TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CODICE_STRUTTURA) From {TERMOLOG.Archivi.Elementi.clWizardStrutture_Opaca.CODICE_STRUTTURA.SER_07})
+            Dim griglia = DirectCast(pagina.Controls.Find("gridFinestre", True).Single(), DataGridView)
+            For Each cella In {Tuple.Create(1, "120"), Tuple.Create(2, "140"), Tuple.Create(3, "")}
+                griglia.CurrentCell = griglia.Rows(0).Cells(cella.Item1)
+                If cella.Item2 = "" Then Exit For
+                griglia.BeginEdit(True)
+                griglia.EditingControl.Text = cella.Item2
+            Next
+            Dim finestra = Assert.Single(pagina.GetStruttureSelezionate())
+            Assert.Equal(120.0, finestra.Larghezza)
+            Assert.Equal(140.0, finestra.Altezza)
+            Assert.Equal("SER.07 [120x140]", finestra.Nome)
+        End Using
+    End Sub
+
+    ' The envelope's structure list shows a window of the report database with its size, for a room to take (a window
+    ' had no geometry to read its size into, and the list stopped at it).
+    <Fact>
+    Public Sub ElencoStruttureMostraLaFinestraConLeMisure()
+        Dim rel = IO.Path.Combine(IO.Path.GetTempPath(), "pdc_" & Guid.NewGuid().ToString("N") & ".rel")
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), rel, True)
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & rel)
+            cn.Open()
+            Using c = cn.CreateCommand()
+                c.CommandText = "INSERT INTO Finestre (DescrizioneS,Guid,Codice,Uw,Larghezza1,Altezza1,DoveDisperdo,DataModifica) VALUES ('SER.07 [120x140]','g1','SER.07',2,120,140,'Esterno','2026-01-01')"
+                c.ExecuteNonQuery()
+            End Using
+        End Using
+        Using selettore As New TERMOLOG.Archivi.ctrSelettoreStrutture With {.nomedb = rel}
+            selettore.New_Load()
+            Dim albero = DirectCast(selettore.Controls.Find("AdvTree1", True).Single(), DevComponents.AdvTree.AdvTree)
+            Dim finestra = albero.Nodes(5).Nodes(0).Nodes(0)
+            Assert.Equal("SER.07 [120x140]", finestra.Text)
+            Assert.Equal("120x140", finestra.Cells(1).Text)
+        End Using
+    End Sub
 End Class
