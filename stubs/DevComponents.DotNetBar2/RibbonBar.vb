@@ -1,5 +1,6 @@
 ' Stand-in for DevComponents.DotNetBar.RibbonBar: a bar that shows its items (buttons, labels, hosted controls) in a row;
-' docked beside other bars in a ribbon's panel, in columns as tall as the panel (as a ribbon stacks its small buttons).
+' docked beside other bars in a ribbon's panel, in columns as tall as the panel (as a ribbon stacks its small buttons);
+' its title (Text) is drawn in a strip under its items.
 Namespace DevComponents.DotNetBar
     Partial Public Class RibbonBar
         Inherits System.Windows.Forms.FlowLayoutPanel
@@ -14,7 +15,16 @@ Namespace DevComponents.DotNetBar
         Public Property ContainerControlProcessDialogKey As Boolean
         Public Property DragDropSupport As Boolean
         Public Property LicenseKey As String
-        Public Property TitleVisible As Boolean = True
+        Private titoloVisibile As Boolean = True
+        Public Property TitleVisible As Boolean
+            Get
+                Return titoloVisibile
+            End Get
+            Set(value As Boolean)
+                titoloVisibile = value
+                MostraTitolo()
+            End Set
+        End Property
         Public Property VerticalItemAlignment As eVerticalItemsAlignment
         Public Property HorizontalItemAlignment As eHorizontalItemsAlignment
         Public Property Images As System.Windows.Forms.ImageList
@@ -30,6 +40,54 @@ Namespace DevComponents.DotNetBar
             Dim affiancata = Dock = System.Windows.Forms.DockStyle.Left OrElse Dock = System.Windows.Forms.DockStyle.Right
             FlowDirection = If(affiancata, System.Windows.Forms.FlowDirection.TopDown, System.Windows.Forms.FlowDirection.LeftToRight)
             WrapContents = affiancata
+        End Sub
+
+        ' the height of the title's strip (0: no title shown)
+        Friend ReadOnly Property AltezzaTitolo As Integer
+            Get
+                Return If(titoloVisibile AndAlso Not String.IsNullOrEmpty(Text), Font.Height + 4, 0)
+            End Get
+        End Property
+
+        ' the items keep out of the title's strip at the bottom
+        Private Sub MostraTitolo()
+            Padding = New System.Windows.Forms.Padding(Padding.Left, Padding.Top, Padding.Right, AltezzaTitolo)
+            Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
+            MostraTitolo()
+        End Sub
+
+        Protected Overrides Sub OnFontChanged(e As EventArgs)
+            MyBase.OnFontChanged(e)
+            MostraTitolo()
+        End Sub
+
+        ' a bar is at least as wide as its title
+        Public Overrides Function GetPreferredSize(proposedSize As System.Drawing.Size) As System.Drawing.Size
+            Dim s = MyBase.GetPreferredSize(proposedSize)
+            If AltezzaTitolo > 0 Then s.Width = Math.Max(s.Width, System.Windows.Forms.TextRenderer.MeasureText(Text, If(TitleStyle.Font, Font)).Width + 8)
+            Return s
+        End Function
+
+        ' the title in the colours and font of its TitleStyle where the code sets them
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim t = AltezzaTitolo
+            If t = 0 Then Return
+            Dim striscia As New System.Drawing.Rectangle(0, Height - t, Width, t)
+            If Not TitleStyle.BackColor.IsEmpty Then
+                Using fondo As New System.Drawing.SolidBrush(TitleStyle.BackColor)
+                    e.Graphics.FillRectangle(fondo, striscia)
+                End Using
+            End If
+            Using penna As New System.Drawing.Pen(System.Drawing.SystemColors.ControlDark)
+                e.Graphics.DrawLine(penna, Width - 1, 2, Width - 1, Height - 1)
+            End Using
+            Dim colore = If(TitleStyle.TextColor.IsEmpty, ForeColor, TitleStyle.TextColor)
+            System.Windows.Forms.TextRenderer.DrawText(e.Graphics, Text, If(TitleStyle.Font, Font), striscia, colore, System.Windows.Forms.TextFormatFlags.HorizontalCenter Or System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.EndEllipsis)
         End Sub
 
         ' Builds one control per item: a button for a ButtonItem, a label for a LabelItem, the hosted control of a ControlContainerItem.

@@ -20,11 +20,16 @@ Namespace DevComponents.DotNetBar
             MyBase.SetBoundsCore(x, y, width, height, specified)
         End Sub
 
+        ' the space under the strip at the ribbon's own height
+        Friend Function SpazioPannello() As Integer
+            If altezzaPropria < 0 Then altezzaPropria = Height
+            Return altezzaPropria - (Height - ClientSize.Height) - Padding.Vertical - strip.Height
+        End Function
+
         ' the panel under the strip is made as high as the shown panel's rows need (0: the ribbon's own height); the
         ' height asked is kept, as the window takes it later
         Friend Sub AltezzaPerPannello(necessaria As Integer)
-            If altezzaPropria < 0 Then altezzaPropria = Height
-            Dim spazio = altezzaPropria - (Height - ClientSize.Height) - Padding.Vertical - strip.Height
+            Dim spazio = SpazioPannello()
             Dim voluta = altezzaPropria + Math.Max(0, necessaria - spazio)
             If voluta = altezzaVoluta OrElse (altezzaVoluta < 0 AndAlso voluta = Height) Then Return
             altezzaVoluta = voluta

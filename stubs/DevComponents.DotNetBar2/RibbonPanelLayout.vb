@@ -1,7 +1,7 @@
 ' Stand-in for the way DevComponents.DotNetBar.RibbonPanel fits its ribbon bars: the bars docked left stand side by side
-' as docking puts them; when bars laying their items in a row pass the right edge of the panel that fills the ribbon,
-' each bar that does not fit starts a new row, a bar wider than the panel wraps its own items, and the ribbon grows to
-' show every row.
+' as docking puts them; when they pass the right edge of the panel that fills the ribbon, each bar that does not fit
+' starts a new row (a bar laying its items in a row and wider than the panel wraps its own items), and the ribbon grows
+' to show every row; bars laying their items in columns are as tall as the ribbon's own panel space plus their titles.
 Namespace DevComponents.DotNetBar
     Friend Class RibbonPanelLayout
         Inherits System.Windows.Forms.Layout.LayoutEngine
@@ -28,19 +28,25 @@ Namespace DevComponents.DotNetBar
             Dim r = p.DisplayRectangle
             r.Width = ribbon.DisplayRectangle.Width - p.Padding.Horizontal
             Dim barre = p.Controls.OfType(Of RibbonBar)().Where(Function(b) b.Visible AndAlso b.Dock = System.Windows.Forms.DockStyle.Left).OrderBy(Function(b) b.Left).ToList()
-            If barre.Count = 0 OrElse barre.Max(Function(b) b.Right) <= r.Right OrElse barre.Any(Function(b) b.FlowDirection <> System.Windows.Forms.FlowDirection.LeftToRight) Then
+            Dim colonne = barre.Where(Function(b) b.FlowDirection <> System.Windows.Forms.FlowDirection.LeftToRight).ToList()
+            Dim titolo = If(colonne.Count = 0, 0, colonne.Max(Function(b) b.AltezzaTitolo))
+            If barre.Count = 0 OrElse (barre.Max(Function(b) b.Right) <= r.Right AndAlso titolo = 0) Then
                 ribbon.AltezzaPerPannello(0)
                 Return risultato
             End If
+            Dim altezzaColonne = ribbon.SpazioPannello() - p.Padding.Vertical + titolo
             Dim x = r.Left, y = r.Top, altezzaRiga = 0
             For Each b In barre
                 Dim w = b.Width
-                If w > r.Width AndAlso Not b.WrapContents Then
+                If colonne.Contains(b) Then
+                    ' (the flow panel's measure starts a new column one pixel before its layout does)
+                    w = b.GetPreferredSize(New System.Drawing.Size(0, altezzaColonne + 1)).Width
+                ElseIf w > r.Width AndAlso Not b.WrapContents Then
                     b.WrapContents = True
                     barreAcapo.Add(b)
                     w = r.Width
                 End If
-                Dim h = b.GetPreferredSize(New System.Drawing.Size(w, 0)).Height
+                Dim h = If(colonne.Contains(b), altezzaColonne, b.GetPreferredSize(New System.Drawing.Size(w, 0)).Height)
                 If x > r.Left AndAlso x + w > r.Right Then
                     x = r.Left
                     y += altezzaRiga

@@ -5,7 +5,9 @@ Namespace DevComponents.DotNetBar
 
         Public Event Changed As EventHandler
 
+        ' an item already in the collection is not added again
         Protected Overrides Sub InsertItem(index As Integer, item As BaseItem)
+            If Contains(item) Then Return
             MyBase.InsertItem(index, item)
             RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
@@ -30,7 +32,7 @@ Namespace DevComponents.DotNetBar
         Public Overloads Function Add(item As BaseItem, position As Integer) As Integer
             If position < 0 OrElse position > Count Then position = Count
             Insert(position, item)
-            Return position
+            Return IndexOf(item)
         End Function
     End Class
 End Namespace
