@@ -98,12 +98,12 @@ Namespace DevComponents.AdvTree
 
         Public Sub ClearAndDisposeAllNodes()
             _nodes.Clear()
-            Nascosti.Clear()
         End Sub
 
         Public Sub New()
-            _nodes = New NodeCollection(MyBase.Nodes, Nothing)
+            _nodes = New NodeCollection(MyBase.Nodes, Nothing) With {.Albero = Me}
             Columns.Tree = Me
+            DrawMode = System.Windows.Forms.TreeViewDrawMode.OwnerDrawText
         End Sub
 
         Public Shadows ReadOnly Property Nodes As NodeCollection
@@ -121,19 +121,10 @@ Namespace DevComponents.AdvTree
             End Set
         End Property
 
-        ' Searches every level for the first node with the given name.
-        ' Hidden nodes (out of the tree until shown again), which FindNodeByName finds as the real tree does.
-        Friend ReadOnly Nascosti As New List(Of Node)
-
+        ' Searches every level for the first node with the given name (hidden nodes too).
         Public Function FindNodeByName(name As String) As Node
             Dim found As Node() = _nodes.Find(name, True)
-            If found.Length > 0 Then Return found(0)
-            For Each n As Node In Nascosti
-                If String.Equals(n.Name, name, StringComparison.OrdinalIgnoreCase) Then Return n
-                Dim sotto As Node() = n.Nodes.Find(name, True)
-                If sotto.Length > 0 Then Return sotto(0)
-            Next
-            Return Nothing
+            Return If(found.Length > 0, found(0), Nothing)
         End Function
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit

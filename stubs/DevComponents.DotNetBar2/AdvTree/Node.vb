@@ -8,7 +8,7 @@ Namespace DevComponents.AdvTree
 
         Public ReadOnly Property HasChildNodes As Boolean
             Get
-                Return MyBase.Nodes.Count > 0
+                Return Nodes.Count > 0
             End Get
         End Property
 
@@ -71,9 +71,9 @@ Namespace DevComponents.AdvTree
         Public Property Selectable As Boolean = True
         Public Property CheckBoxStyle As DotNetBar.eCheckBoxStyle
         Private _checkBoxVisible As Boolean
-        Private _hiddenFrom As System.Windows.Forms.TreeNodeCollection
-        Private _hiddenAt As Integer
-        Private _hiddenTree As AdvTree
+        ' the collection that holds the node (hidden or not)
+        Friend Contenitore As NodeCollection
+        Private _nascosto As Boolean
 
         ' A tree shows check boxes once one of its nodes asks for one.
         Public Property CheckBoxVisible As Boolean
@@ -86,30 +86,48 @@ Namespace DevComponents.AdvTree
             End Set
         End Property
 
-        ' A hidden node leaves its parent's list (its tree still finds it by name) and comes back at the same place when shown.
+        ' A hidden node stays in its parent's Nodes, in its place, and is only not shown.
         Public Property Visible As Boolean
             Get
-                Return _hiddenFrom Is Nothing
+                Return Not _nascosto
             End Get
             Set(value As Boolean)
-                If Not value AndAlso _hiddenFrom Is Nothing AndAlso TreeView IsNot Nothing Then
-                    _hiddenFrom = If(MyBase.Parent Is Nothing, TreeView.Nodes, MyBase.Parent.Nodes)
-                    _hiddenAt = Index
-                    _hiddenTree = TryCast(TreeView, AdvTree)
-                    If _hiddenTree IsNot Nothing Then
-                        ' a node of the same name hidden before (a tree filled again) gives way to this one
-                        _hiddenTree.Nascosti.RemoveAll(Function(n) String.Equals(n.Name, Name, StringComparison.OrdinalIgnoreCase))
-                        _hiddenTree.Nascosti.Add(Me)
-                    End If
-                    Remove()
-                ElseIf value AndAlso _hiddenFrom IsNot Nothing Then
-                    _hiddenFrom.Insert(Math.Min(_hiddenAt, _hiddenFrom.Count), Me)
-                    _hiddenFrom = Nothing
-                    If _hiddenTree IsNot Nothing Then _hiddenTree.Nascosti.Remove(Me)
-                    _hiddenTree = Nothing
-                End If
+                If value = Visible Then Return
+                Dim c = Contenitore
+                If c Is Nothing AndAlso TypeOf MyBase.Parent Is Node Then c = DirectCast(MyBase.Parent, Node).Nodes
+                If c Is Nothing AndAlso TypeOf TreeView Is AdvTree Then c = DirectCast(TreeView, AdvTree).Nodes
+                If c IsNot Nothing Then c.Allinea()
+                _nascosto = Not value
+                If c IsNot Nothing Then c.Mostra(Me, value)
             End Set
         End Property
+
+        ' Place, parent, siblings and removal go by the node's collection, hidden nodes too.
+        Public Shadows ReadOnly Property Index As Integer
+            Get
+                Return If(Contenitore Is Nothing, MyBase.Index, Contenitore.IndexOf(Me))
+            End Get
+        End Property
+
+        Public Shadows ReadOnly Property NextNode As Node
+            Get
+                If Contenitore Is Nothing Then Return TryCast(MyBase.NextNode, Node)
+                Dim i = Contenitore.IndexOf(Me) + 1
+                Return If(i < Contenitore.Count, Contenitore(i), Nothing)
+            End Get
+        End Property
+
+        Public Shadows ReadOnly Property PrevNode As Node
+            Get
+                If Contenitore Is Nothing Then Return TryCast(MyBase.PrevNode, Node)
+                Dim i = Contenitore.IndexOf(Me) - 1
+                Return If(i >= 0, Contenitore(i), Nothing)
+            End Get
+        End Property
+
+        Public Shadows Sub Remove()
+            If Contenitore IsNot Nothing Then Contenitore.Remove(Me) Else MyBase.Remove()
+        End Sub
 
         Public Function Copy() As Node
             Return DirectCast(Clone(), Node)
@@ -121,7 +139,8 @@ Namespace DevComponents.AdvTree
 
         Public ReadOnly Property TreeControl As AdvTree
             Get
-                Return TryCast(TreeView, AdvTree)
+                If TreeView IsNot Nothing OrElse Contenitore Is Nothing Then Return TryCast(TreeView, AdvTree)
+                Return If(Contenitore.ParentNode Is Nothing, Contenitore.Albero, Contenitore.ParentNode.TreeControl)
             End Get
         End Property
 
@@ -187,6 +206,7 @@ Namespace DevComponents.AdvTree
         ' named by part 028 (solar): the parent node, as an AdvTree node
         Public Shadows ReadOnly Property Parent As Node
             Get
+                If _nascosto AndAlso Contenitore IsNot Nothing Then Return Contenitore.ParentNode
                 Return TryCast(MyBase.Parent, Node)
             End Get
         End Property
