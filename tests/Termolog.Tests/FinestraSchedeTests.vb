@@ -54,6 +54,48 @@ Public Class FinestraSchedeTests
         End Using
     End Sub
 
+    ' The zone editor's zone and room name boxes suggest the names the designer reads from its resources (none empty:
+    ' an empty suggestion broke every key typed in the box).
+    <Fact> Sub I_nomi_di_zona_e_locale_suggeriscono_nomi()
+        Using z As New Termolog.ctrZONA_2013
+            For Each box In {z.txtDescrizione_Zona, z.txtDescrizione_Locale}
+                Dim nomi = box.AutoCompleteCustomSource.Cast(Of String)().ToList()
+                Assert.Equal(12, nomi.Count)
+                Assert.DoesNotContain(nomi, Function(n) String.IsNullOrEmpty(n))
+            Next
+        End Using
+    End Sub
+
+    ' The Zone tab's "Nuovo" bar: the window adds its buttons again to the bar the designer filled; each shows once.
+    <Fact> Sub La_barra_Nuovo_delle_zone_mostra_ogni_pulsante_una_volta()
+        Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
+        Dim barra = CType(Campo(f, "RibbonBarZone_Edificio"), DevComponents.DotNetBar.RibbonBar)
+        Assert.Equal(5, barra.Items.Count)
+        Assert.Equal(5, barra.Controls.Count)
+    End Sub
+
+    ' The structures tab: a wall of the archive added to the project (its context menu's first item) shows in the
+    ' project's list under the walls; the empty groups are hidden and stay in the list, in their place.
+    <Fact> Sub La_parete_aggiunta_dall_archivio_si_vede_nella_relazione()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
+        Campo(f, "newTabStrutture").RaiseClick()
+        Dim s = Campo(f, "SelezioneStrutture")
+        Dim archivio = CType(Campo(s, "trvStruA"), DevComponents.AdvTree.AdvTree)
+        archivio.SelectedNode = archivio.FindNodeByText("Parete in mattoni pieni isolata")
+        CType(Campo(s, "ContextMenuStrip1"), ContextMenuStrip).Tag = "A"
+        CType(Campo(s, "TrasferisciToolStripMenuItem"), ToolStripMenuItem).PerformClick()
+
+        Dim gruppi = CType(Campo(s, "AdvTree1"), DevComponents.AdvTree.AdvTree).Nodes
+        Dim pareti = gruppi(0)
+        Assert.True(pareti.Visible)
+        Assert.Equal("Parete in mattoni pieni isolata", pareti.Nodes(0).Text)
+        Assert.False(gruppi(1).Visible)
+        Assert.Equal(1, gruppi(1).Index)
+    End Sub
+
     Private Shared Function Discendenti(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Discendenti(x)))
     End Function
