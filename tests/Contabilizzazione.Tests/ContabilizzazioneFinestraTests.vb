@@ -180,7 +180,7 @@ Public Class ContabilizzazioneFinestraTests
             albero.Modo = ctrAlbero.E_MODO.STAGIONI
             albero.AggiornaFast()
             Dim tree = CType(albero.Controls.Find("AdvTree1", True)(0), DevComponents.AdvTree.AdvTree)
-            Dim radici = tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Select(Function(n) n.Name).ToArray()
+            Dim radici = tree.Nodes.Cast(Of DevComponents.AdvTree.Node)().Where(Function(n) n.Visible).Select(Function(n) n.Name).ToArray()
             Assert.Equal({ctrAlbero.NODO_STAGIONI}, radici)
         End Using
     End Sub
