@@ -65,13 +65,6 @@ Namespace DevComponents.DotNetBar
             MostraTitolo()
         End Sub
 
-        ' a bar is at least as wide as its title
-        Public Overrides Function GetPreferredSize(proposedSize As System.Drawing.Size) As System.Drawing.Size
-            Dim s = MyBase.GetPreferredSize(proposedSize)
-            If AltezzaTitolo > 0 Then s.Width = Math.Max(s.Width, System.Windows.Forms.TextRenderer.MeasureText(Text, If(TitleStyle.Font, Font)).Width + 8)
-            Return s
-        End Function
-
         ' the title in the colours and font of its TitleStyle where the code sets them
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
             MyBase.OnPaint(e)

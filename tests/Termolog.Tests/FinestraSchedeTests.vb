@@ -84,6 +84,10 @@ Public Class FinestraSchedeTests
         Campo(f, "newTabStrutture").RaiseClick()
         Dim s = Campo(f, "SelezioneStrutture")
         Dim archivio = CType(Campo(s, "trvStruA"), DevComponents.AdvTree.AdvTree)
+        Dim fine = Date.Now.AddSeconds(30)
+        Do While archivio.FindNodeByText("Parete in mattoni pieni isolata") Is Nothing AndAlso Date.Now < fine
+            Application.DoEvents() ' the archive tree is filled when its background loads end
+        Loop
         archivio.SelectedNode = archivio.FindNodeByText("Parete in mattoni pieni isolata")
         CType(Campo(s, "ContextMenuStrip1"), ContextMenuStrip).Tag = "A"
         CType(Campo(s, "TrasferisciToolStripMenuItem"), ToolStripMenuItem).PerformClick()
