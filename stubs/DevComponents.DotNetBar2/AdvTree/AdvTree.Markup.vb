@@ -1,6 +1,6 @@
 ' Stand-in for DevComponents.AdvTree.AdvTree (continued): a node's text in DotNetBar markup (<br/>, <b>, <i>,
 ' <font color=...>) is drawn as its words: a line per <br/>, bold, italic and coloured where the tags say; the rows grow
-' to the most lines a node has.
+' to the most lines a node has. Plain texts are drawn here too.
 Namespace DevComponents.AdvTree
     Partial Public Class AdvTree
         Private _righe As Integer = 1
@@ -8,14 +8,15 @@ Namespace DevComponents.AdvTree
 
         Protected Overrides Sub OnDrawNode(e As System.Windows.Forms.DrawTreeNodeEventArgs)
             MyBase.OnDrawNode(e)
-            If e.Node Is Nothing OrElse e.Node.Text Is Nothing OrElse Not e.Node.Text.Contains("<") Then
+            If e.Node Is Nothing OrElse String.IsNullOrEmpty(e.Node.Text) Then
                 e.DrawDefault = True
                 Return
             End If
             Dim carattere = If(e.Node.NodeFont, Font)
             Dim scelto = (e.State And System.Windows.Forms.TreeNodeStates.Selected) <> 0
             Dim colore = If(scelto, System.Drawing.SystemColors.HighlightText, If(e.Node.ForeColor.IsEmpty, ForeColor, e.Node.ForeColor))
-            Dim righe = RigheDelMarkup(e.Node.Text)
+            ' (plain text too: the view's own drawing leaves a selected node's text blank)
+            Dim righe = If(e.Node.Text.Contains("<"), RigheDelMarkup(e.Node.Text), New List(Of List(Of Pezzo)) From {New List(Of Pezzo) From {New Pezzo With {.Testo = e.Node.Text}}})
             If righe.Count > _righe Then
                 ' the rows grow once the drawing is done
                 If _righe = 1 Then _altezzaRiga = ItemHeight
