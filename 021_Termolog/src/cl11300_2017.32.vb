@@ -610,7 +610,7 @@ Partial Public Class cl11300_2017
 
         'ricarico il salvataggio iniziale
         Dim sal_EpiX_LoadFromSaved As New clSalvataggio_Involucro_2013(clGlobal.E_QUANTO_CALCOLO.EpiX,
-                                                               clGlobal.E_COSA_CALCOLO.CERTIFICAZIONE_QGn_OUT,
+                                                               clGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE,
                                                                ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO,
                                                                Edificio, progettoCorrente,
                                                                folderTemp, "",

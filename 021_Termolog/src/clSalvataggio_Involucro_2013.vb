@@ -106,7 +106,7 @@ Public Class clSalvataggio_Involucro_2013
         ' The zone and UI cases also add GUID. Any other QuantoCalcolo value leaves file as
         ' Nothing.
         Select Case QuantoCalcolo
-            Case ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_QUANTO_CALCOLO.LEGGE_90
+            Case ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_QUANTO_CALCOLO.LEGGE_90, ClGlobal.E_QUANTO_CALCOLO.EpiX, ClGlobal.E_QUANTO_CALCOLO.NUMERICO
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_" & (AppoggioNome_STR) & ".xml")
             Case ClGlobal.E_QUANTO_CALCOLO.Una_Zona_Riscaldata
                 file = IO.Path.Combine(FolderTemp, "Risultati_INVOLUCRO_UI_" & GUID & "_" & (AppoggioNome_STR) & ".xml")
