@@ -116,7 +116,7 @@ Public Class FinestraTests
     Private Shared ReadOnly TeMensili As Double() = {-3.0, -1, 4, 9, 14, 18, 21, 20, 16, 10, 4, -1}
 
     ' The project above (its wall's U given) calculated as the test below describes, in the user's it-IT culture.
-    Private Shared Function Calcolato(u As Double, Optional acs As Boolean = True) As Termolog.frmTermolog
+    Private Shared Function Calcolato(u As Double) As Termolog.frmTermolog
         Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
         Directory.CreateDirectory(Path.GetDirectoryName(db))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
@@ -148,14 +148,12 @@ Public Class FinestraTests
             impianto.Show()
             Campo(impianto, "chkRisc").Checked = True
             Campo(impianto, "chkIdro").Checked = True
-            Campo(impianto, "chkACS").Checked = acs
+            Campo(impianto, "chkACS").Checked = True
             Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
             Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
             Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-            If acs Then
-                Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
-                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-            End If
+            Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
+            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
             Assert.Equal(DialogResult.OK, impianto.DialogResult)
         End Using
         ' The new building's default heating system deleted on the heating tab, confirmed with its generation system.
@@ -230,22 +228,22 @@ Public Class FinestraTests
 
     ' The APE's class as the print's XML export writes it after that calculation: the unit's EPgl,nren against the limit of
     ' the certificate's reference building (the calculation's first pass), in the plate's steps (A4 up to 0.4 x the limit ...
-    ' F up to 3.5 x, G above). A well-insulated wall and a poorly insulated one give two classes. Heating only: without a box
-    ' for the zone's hot-water delivery temperature, the hot water's need comes out below zero.
+    ' F up to 3.5 x, G above). A well-insulated wall and a poorly insulated one give two classes. With the hot water on (the
+    ' zone's delivery temperature 40 °C) its EP is in the limit, and the reference pass reads back its saved envelope (EPH,nd lim).
     <Fact> Sub APE_classe_dal_limite_dell_edificio_di_riferimento()
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         Try
             Dim classi As New List(Of String)
             For Each u In {0.2, 3.0}
-                Calcolato(u, False)
+                Calcolato(u)
                 Dim oCosa As ClGlobal.E_COSA_CALCOLO
                 ClGlobal.OutputXML_IMPIANTO_ParametriDefault(oCosa)
                 Dim ua = ClGlobal.edificio.UnitàImmobiliari(0)
                 Dim cert As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ua.GUID, False, False, False, False, "", oCosa, False)
                 cert.CaricaDaXML()
-                ' the limit taken over, the unit's envelope index (EPH,nd, from the envelope saved by the pass) kept
-                Assert.True(cert.Ep_gl_Limite_nren_CER > 0 AndAlso cert.Ep_invol_H > 0)
+                ' the limit taken over, the unit's envelope index and its limit (EPH,nd, from the envelopes saved by the passes) kept
+                Assert.True(cert.Ep_gl_Limite_nren_CER > 0 AndAlso cert.Ep_W_nren > 0 AndAlso cert.Ep_invol_H > 0 AndAlso cert.Ep_invol_H_limite_CER > 0)
                 Dim xml = Path.Combine(ClGlobal.folderTemp, "APE.xml")
                 Call New Termolog.Elementi.Attestato(ua.GUID, Nothing, ClGlobal.folderTemp, frmTermolog.E_QUALE_STAMPA.SINTESI, False, "").EsportaCertificatoXML(xml, ClGlobal.prog, ua)
                 Dim classe = XDocument.Load(xml).Root.Element("prestazioneGlobale").Element("prestazioneEnergeticaGlobale").Element("classificazione").Element("classeEnergetica").Value

@@ -269,7 +269,7 @@ Partial Public Class clZonaRiscaldata_11300
     Public Property Teta_w_avg_w As Double
 
 #Region "DATI UNI TS 11300-1:2014 - DESTINAZIONE D'USO: TERZIARIO"
-    Public Property tetaEr As Double
+    Public Property tetaEr As Double = 40
     Public Property _tetaO As Double
     ''' <summary>
     ''' Shared, so it reads the annual mean from the project passed in, not from this instance's
