@@ -573,8 +573,25 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim a As New System.ComponentModel.CancelEventArgs()
             RaiseEvent CurrentCellValidating(Me, a)
             e.Cancel = a.Cancel
+            ' A typed text the column's value type or range refuses stays in the cell; CurrentCellErrorMessage gets the
+            ' column's message, which the grid shows unless a handler cancels it.
+            If Not e.Cancel AndAlso IsCurrentCellInEditMode AndAlso ValoreRifiutato(e.ColumnIndex + 1, If(e.FormattedValue, "").ToString()) Then
+                e.Cancel = True
+                Dim m As New GridCurrentCellErrorMessageEventArgs(Model.ColStyle(e.ColumnIndex + 1).ValidateValue.ErrorMessage)
+                RaiseEvent CurrentCellErrorMessage(Me, m)
+                If Not m.Cancel Then System.Windows.Forms.MessageBox.Show(m.Text)
+            End If
             MyBase.OnCellValidating(e)
         End Sub
+
+        ' True when the column keeps numbers and the text is none (with StrictValueType) or lies outside ValidateValue's range.
+        Private Function ValoreRifiutato(col As Integer, testo As String) As Boolean
+            Dim s = Model.ColStyle(col)
+            If testo = "" OrElse s.CellValueType Is Nothing OrElse s.CellValueType Is GetType(String) Then Return False
+            Dim v As Double
+            If Not Double.TryParse(testo, v) Then Return s.StrictValueType
+            Return s.ValidateValue.IsOutside(testo)
+        End Function
 
         Protected Overrides Sub OnCellMouseEnter(e As System.Windows.Forms.DataGridViewCellEventArgs)
             MyBase.OnCellMouseEnter(e)

@@ -6,6 +6,7 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Sub New(style As GridStyleInfo)
             Text = style.Text
+            _valore = style._valore
             CellType = style.CellType
             HorizontalAlignment = style.HorizontalAlignment
             VerticalAlignment = style.VerticalAlignment

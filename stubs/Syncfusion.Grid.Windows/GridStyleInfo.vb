@@ -4,7 +4,19 @@ Namespace Syncfusion.Windows.Forms.Grid
         Inherits Syncfusion.Styles.StyleInfoBase
         Private _font As GridFontInfo
 
-        Public Property Text As String = ""
+        Private _text As String = ""
+        Private _valore As Object
+
+        ' The cell's text; setting it drops the value set through CellValue.
+        Public Property Text As String
+            Get
+                Return _text
+            End Get
+            Set(value As String)
+                _text = value
+                _valore = Nothing
+            End Set
+        End Property
         Public Property CellType As String = "TextBox"
         Public Property CellValueType As Type = GetType(String)
         Public Property CellAppearance As GridCellAppearance
@@ -40,13 +52,14 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property NumericUpDown As GridNumericUpDownCellInfo
         Public Property Trimming As System.Drawing.StringTrimming
 
-        ' The cell's value: its text.
+        ' The cell's value as it was set (a number stays a number), its text when it was set as text.
         Public Property CellValue As Object
             Get
-                Return Text
+                Return If(_valore, Text)
             End Get
             Set(value As Object)
                 Text = If(value Is Nothing, "", value.ToString())
+                If Not TypeOf value Is DBNull Then _valore = value
             End Set
         End Property
 

@@ -1,4 +1,5 @@
-' Stand-in for Syncfusion.Windows.Forms.Tools.SuperToolTip: shows a ToolTipInfo in a small borderless window at a screen point, until hidden.
+' Stand-in for Syncfusion.Windows.Forms.Tools.SuperToolTip: shows a ToolTipInfo in a small borderless window at a screen point, until the mouse
+' leaves its control, it is clicked or ToolTipDuration (seconds) runs out.
 Namespace Syncfusion.Windows.Forms.Tools
     Public Class SuperToolTip
         Inherits System.ComponentModel.Component
@@ -33,6 +34,7 @@ Namespace Syncfusion.Windows.Forms.Tools
             If Not tips.ContainsKey(control) Then
                 AddHandler control.MouseHover, Sub() If tips.ContainsKey(control) AndAlso tips(control) IsNot Nothing Then Show(tips(control), System.Windows.Forms.Cursor.Position + New System.Drawing.Size(12, 16))
                 AddHandler control.MouseLeave, Sub() Hide()
+                AddHandler control.MouseDown, Sub() Hide()
             End If
             tips(control) = info
         End Sub
@@ -40,15 +42,27 @@ Namespace Syncfusion.Windows.Forms.Tools
         Public Sub Show(info As ToolTipInfo, position As System.Drawing.Point)
             Hide()
             _window = New System.Windows.Forms.Form With {.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None, .ShowInTaskbar = False, .TopMost = True,
-                .StartPosition = System.Windows.Forms.FormStartPosition.Manual, .Location = position, .AutoSize = True, .BackColor = System.Drawing.SystemColors.Info}
+                .StartPosition = System.Windows.Forms.FormStartPosition.Manual, .Location = position, .AutoSize = True, .BackColor = System.Drawing.SystemColors.Info,
+                .AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink, .MinimumSize = New System.Drawing.Size(1, 1)}
             Dim lbl As New System.Windows.Forms.Label With {.AutoSize = True, .Text = (info.Header.Text & vbCrLf & info.Body.Text & vbCrLf & info.Footer.Text).Trim()}
             _window.Controls.Add(lbl)
+            AddHandler lbl.Click, Sub() Hide()
+            AddHandler _window.Click, Sub() Hide()
+            _timer.Interval = If(ToolTipDuration > 0, ToolTipDuration, 5) * 1000
+            _timer.Start()
             _window.Show()
         End Sub
 
         Public Sub Hide()
+            _timer.Stop()
             If _window IsNot Nothing Then _window.Close()
             _window = Nothing
+        End Sub
+
+        Private WithEvents _timer As New System.Windows.Forms.Timer
+
+        Private Sub _timer_Tick(sender As Object, e As EventArgs) Handles _timer.Tick
+            Hide()
         End Sub
 
         Private ReadOnly tipsAltri As New Dictionary(Of Object, ToolTipInfo)

@@ -126,7 +126,7 @@ Public Class FinestraDatiProgettoTests
 
     ' The Structures tab's new wall (STRUTTURA_Esistente_Mostra's editor on the project's database) of a new project:
     ' the materials panel lists the archive's materials, the wall begins between the inside and outside surface
-    ' resistances, and four layers dropped from the panel with their thicknesses give U = 1/(Rsi + Rse + sum d/lambda).
+    ' resistances, and four layers dropped from the panel with their thicknesses give each layer's R and U = 1/(Rsi + Rse + sum d/lambda).
     ' Saved, the wall reads back with its six layers.
     <Fact> Sub Parete_di_materiali_dell_archivio_con_le_resistenze_superficiali()
         InItaliano(
@@ -152,6 +152,8 @@ Public Class FinestraDatiProgettoTests
                         r += strati(i).Item2 / 1000 / strati(i).Item3
                     Next
                     Assert.Equal(1 / r, CDbl(Campo(p, "lblU").Text), 3)
+                    ' Each layer's R (column 3) shows its number, formatted from the value column 24 keeps as a number.
+                    Assert.Equal((0.015 / 0.7).ToString("#,##0.000"), CStr(foglio(2, 3).Text))
                     Campo(p, "txtNome").Text = "Parete in laterizio isolata"
                     Assert.True(CBool(Esegui(p, "Struttura_Registra")))
                     id = CInt(Campo(p, "IDStruttura"))
