@@ -113,6 +113,34 @@ Public Class FinestraTests
         Assert.Equal(0.5, CDbl(disp.U), 3)
     End Sub
 
+    ' A second piece of the wall put in the room through the insert dialog as a user fills it: 12,5 m2 facing S. The
+    ' orientation combo lies in the dialog at a usable size (it was a 22x22 box the user could not open), and its
+    ' choice reaches the table's row and the saved dispersion.
+    <Fact> Sub Parete_inserita_con_orientamento_scelto_nel_dialogo()
+        Dim idParete As Integer
+        Dim f = NuovoProgettoConParete(idParete)
+        Dim tabella = Campo(f, "CtrDispersioni1")
+        Dim zona = ClGlobal.prog.IstanzaProprieta.gb_Zone(1)
+        Dim parete = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, idParete, False)
+        Using d As New Termolog.frmInserisciStruttura(ClGlobal.prog, parete, "", 0, zona.id, zona.idLocale(1), ClGlobal.folderTemp, "")
+            d.FormMain = f
+            d.LoIG = Campo(tabella, "Ig1")
+            d.Show()
+            Dim dir = CType(Campo(d, "cmbDir"), Control)
+            Dim r = d.RectangleToClient(dir.RectangleToScreen(dir.ClientRectangle))
+            Assert.True(d.ClientRectangle.Contains(r) AndAlso r.Width > 50, r.ToString())
+            Campo(d, "cmbDir").ComboBox.SelectedItem = "S"
+            Digita(d, ("txtAreaSingola", 12.5))
+            d.ValidateChildren()
+            Campo(d, "OK_Button").PerformClick()
+            Esegui(tabella, "TabellaDispersioni_AggiungiModificaRiga", d, 0, True)
+        End Using
+        tabella.TabellaDispersioni_Salva(False)
+        Dim letta As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
+        letta.readFromDB(Nothing, zona.id, True, True)
+        Assert.Equal("S", letta.collLocali.Single().collDispersioni.Single(Function(x) Math.Abs(x.AreaNetta - 12.5) < 0.001).Direzione)
+    End Sub
+
     ' The UNI/TS 11300 calculation the calculation tab's button runs behind its demo check (Calcolo_2014_Legge90: reference
     ' and actual building passes) on the project above, as an Italian user (regional settings it-IT) gets there: the
     ' new project's municipality (from the user's options) entered in the archive with the monthly climate data the user
