@@ -18,8 +18,8 @@ Public Class ctr74_Sezione_4_2_5
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        ' Only NO_PUBBLICO is passed as the values list.
-        cmbAccesso = New CompilaCombo(GetType(CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO), CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO.NO_PUBBLICO)
+        ' Only Altro is passed as the values list.
+        cmbAccesso = New CompilaCombo(GetType(CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO), CompilazioneSezione74_3_2_5.TIPO_ACCESSO_ESTERNO.Altro)
         cmbAccesso.Testo = "Accesso dall'esterno"
         derogaAccesso = New ctrDeroga()
         Aggiungi(cmbAccesso, derogaAccesso)

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi.Antincendio
 
 ''' <summary>
-''' Panel for section 2.3.3.1. Thickness and diameter are editable only for the Si sleeve type.
+''' Panel for section 2.3.3.1. Thickness and diameter are editable only for the steel (Acciaio) sleeve type.
 ''' </summary>
 Public Class ctr74_Sezione_2_3_3_1
     Inherits ctrCompilazioneBase
@@ -117,10 +117,10 @@ Public Class ctr74_Sezione_2_3_3_1
 #End Region
 
     Private Sub listTipoGuaina_ValueChanged(sender As Object, e As EventArgs) Handles listTipoGuaina.ValueChanged
-        ' Enabled follows what Value returns for the Si option. Any other choice disables both
+        ' Enabled follows what Value returns for the Acciaio option. Any other choice disables both
         ' size fields, but the values they hold are still read into Protocollo.
-        txtSpessore.Enabled = listTipoGuaina.Value(CompilazioneSezione74_2_3_3_1.TIPO_GUAINA.Si)
-        txtDiametro.Enabled = listTipoGuaina.Value(CompilazioneSezione74_2_3_3_1.TIPO_GUAINA.Si)
+        txtSpessore.Enabled = listTipoGuaina.Value(CompilazioneSezione74_2_3_3_1.TIPO_GUAINA.Acciaio)
+        txtDiametro.Enabled = listTipoGuaina.Value(CompilazioneSezione74_2_3_3_1.TIPO_GUAINA.Acciaio)
     End Sub
 
 End Class

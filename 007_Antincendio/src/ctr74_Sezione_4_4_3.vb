@@ -108,13 +108,13 @@ Public Class ctr74_Sezione_4_4_3
     End Sub
 
     ''' <summary>
-    ''' Place P4 enables only the free description, and any other place enables REI and class
+    ''' Place Altro enables only the free description, and any other place enables REI and class
     ''' instead. With no selection, all three are disabled.
     ''' </summary>
     Private Sub cmbLuogo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbLuogo.SelectedIndexChanged
-        txtDescrizione.Enabled = (cmbLuogo.SelectedValue.HasValue AndAlso cmbLuogo.SelectedValue.Value = Archivi.Antincendio.CompilazioneSezione74_4_4_3.TIPO_LUOGO_INSTALLAZIONE4.P4)
-        cmbREI.Enabled = (cmbLuogo.SelectedValue.HasValue AndAlso cmbLuogo.SelectedValue.Value <> Archivi.Antincendio.CompilazioneSezione74_4_4_3.TIPO_LUOGO_INSTALLAZIONE4.P4)
-        chkClasse.Enabled = (cmbLuogo.SelectedValue.HasValue AndAlso cmbLuogo.SelectedValue.Value <> Archivi.Antincendio.CompilazioneSezione74_4_4_3.TIPO_LUOGO_INSTALLAZIONE4.P4)
+        txtDescrizione.Enabled = (cmbLuogo.SelectedValue.HasValue AndAlso cmbLuogo.SelectedValue.Value = Archivi.Antincendio.CompilazioneSezione74_4_4_3.TIPO_LUOGO_INSTALLAZIONE4.Altro)
+        cmbREI.Enabled = (cmbLuogo.SelectedValue.HasValue AndAlso cmbLuogo.SelectedValue.Value <> Archivi.Antincendio.CompilazioneSezione74_4_4_3.TIPO_LUOGO_INSTALLAZIONE4.Altro)
+        chkClasse.Enabled = (cmbLuogo.SelectedValue.HasValue AndAlso cmbLuogo.SelectedValue.Value <> Archivi.Antincendio.CompilazioneSezione74_4_4_3.TIPO_LUOGO_INSTALLAZIONE4.Altro)
     End Sub
 
 End Class

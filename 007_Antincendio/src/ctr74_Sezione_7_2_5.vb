@@ -115,11 +115,11 @@ Public Class ctr74_Sezione_7_2_5
     End Sub
 
     ''' <summary>
-    ''' Class 0 applies only to ttPorta access with gtGrande width. If either combo has no
+    ''' Class 0 applies only to esterno access with gtGrande width. If either combo has no
     ''' selection, the checkbox stays disabled.
     ''' </summary>
     Private Sub enablechkClasse0()
-        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.ttPorta AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.piu09 Then
+        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.esterno AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.piu09 Then
             chkClasse0.Enabled = True
         Else
             chkClasse0.Enabled = False
@@ -127,11 +127,11 @@ Public Class ctr74_Sezione_7_2_5
     End Sub
 
     ''' <summary>
-    ''' Fire resistance and self-closing apply only to ttdisFumo access with gtGrande width. Both
+    ''' Fire resistance and self-closing apply only to zonapasti access with gtGrande width. Both
     ''' controls are always enabled or disabled together.
     ''' </summary>
     Private Sub enablecmbResistenza()
-        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.ttdisFumo AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.piu09 Then
+        If cmbAccessoEsterno.SelectedValue.HasValue AndAlso cmbLarghezza.SelectedValue.HasValue AndAlso cmbAccessoEsterno.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_ACCESSO_7.zonapasti AndAlso cmbLarghezza.SelectedValue.Value = CompilazioneSezione74_7_2_5.TIPO_LARGHEZZA_PORTA_7.piu09 Then
             cmbResistenza.Enabled = True
             chkAutoChiusura.Enabled = True
         Else

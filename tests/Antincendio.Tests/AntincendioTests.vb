@@ -304,6 +304,29 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Page 2.3.3.1 of a 74 case offers the three sleeve kinds of its section (a compile-only "Si" was a fourth) and ticking
+    ' the steel sleeve opens its thickness and diameter (the page read them from "Si", which nobody could tick).
+    <Fact>
+    Public Sub Pagina74_2_3_3_1_GuainaDiAcciaio()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_guaina_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Nuovo()
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        Dim pagina = Antincendio.ctrCompilazioneBase.GetCtrCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, "2.3.3.1")
+        Using f As New Form
+            f.Controls.Add(pagina)
+            f.Show()
+            pagina.New_Load(TERMOLOG.Archivi.Antincendio.HelperAntincendio.TipoCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, "2.3.3.1"))
+            Dim righe = pagina.Controls.Find("tbl", True)(0).Controls
+            Dim scelta = righe.OfType(Of Antincendio.CompilaScelta)().Single()
+            Assert.Equal(3, scelta.Value.Length)
+            scelta.Value = {False, True, False}
+            Assert.True(righe.OfType(Of Antincendio.CompilaNumero)().All(Function(n) n.Enabled))
+            f.Close()
+        End Using
+    End Sub
+
     ' The prototype of the case database as the README's start steps put it in the user's archive folder.
     Private Shared Sub PrototipoInstallato()
         Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)

@@ -442,9 +442,6 @@ Namespace Antincendio
             esterno = 0
             <ComponentModel.Description("Dalla zona consumazione pasti")>
             zonapasti = 1
-            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            <System.ComponentModel.Browsable(False)> ttPorta = 2
-            <System.ComponentModel.Browsable(False)> ttdisFumo = 3
         End Enum
         Public Enum TIPO_LARGHEZZA_PORTA_7
             <ComponentModel.Description("Meno di 0,9 m")>

@@ -10,8 +10,6 @@ Public Class CompilazioneSezione74_2_3_3_1
         <Description("In vista")> Vista
         <Description("Di acciaio")> Acciaio
         <Description("Con almeno uno sfiato verso l'esterno")> Sfiato
-        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        <System.ComponentModel.Browsable(False)> Si = 3
     End Enum
     Public Enum TIPO_MATERIALE_GUAINA
         <Description("Metalliche")> Metalliche

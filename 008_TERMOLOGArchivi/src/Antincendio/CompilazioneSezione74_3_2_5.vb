@@ -18,8 +18,6 @@ Namespace Antincendio
             <ComponentModel.Description("Da strada scoperta privata")> StradaPrivata
             <ComponentModel.Description("Da intercapedine anticendi di larghezza non inferiore a 0,9 m")> Intercapedine
             <ComponentModel.Description("Da spazio diverso da strada scoperta pubblica o privata, o spazio scoperto o intercapedine antincendio")> Altro
-            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            <System.ComponentModel.Browsable(False)> NO_PUBBLICO = 5
         End Enum
 
 #End Region

@@ -46,8 +46,6 @@ Namespace Antincendio
             <ComponentModel.Description("Su elementi verticali")> Verticali
             <ComponentModel.Description("Su elementi orizzontali e verticali")> Entrambi
             <ComponentModel.Description("Altro")> Altro
-            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            <System.ComponentModel.Browsable(False)> P4 = 4
         End Enum
 
         ''' <summary>
