@@ -2,7 +2,7 @@ Imports TERMOLOG
 
 ''' <summary>
 ''' Panel for section 3.1.1. The fire resistance and reaction class fields apply only when the site
-''' is VANO_CONFINANTE. The description applies only when the site is PROPRIO_IMPIANTO.
+''' is Pareti. The description applies only when the site is Altro.
 ''' </summary>
 Public Class ctr74_Sezione_3_1_1
     Inherits ctrCompilazioneBase
@@ -128,9 +128,9 @@ Public Class ctr74_Sezione_3_1_1
 
         If Not cmbLuogo.SelectedValue.HasValue Then Exit Sub
         Select Case cmbLuogo.SelectedValue.Value
-            Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.PROPRIO_IMPIANTO
+            Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.Altro
                 txtDescrizione.Enabled = True
-            Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.VANO_CONFINANTE
+            Case Archivi.Antincendio.CompilazioneSezione74_3_1_1.TIPO_LUOGO_INSTALLAZIONE.Pareti
                 cmbREI.Enabled = True
                 chkClasse.Enabled = True
         End Select

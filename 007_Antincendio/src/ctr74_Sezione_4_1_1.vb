@@ -104,12 +104,12 @@ Public Class ctr74_Sezione_4_1_1
 
         If cmbLuogo.SelectedValue Is Nothing Then Exit Sub
 
-        ' ALTRO enables only the description. LOC_CONGLOBATO enables fire resistance and class.
+        ' ALTRO enables only the description. Pareti enables fire resistance and class.
         ' Any other location leaves all three disabled.
         Select Case cmbLuogo.SelectedValue.Value
             Case TIPO_LUOGO_INSTALLAZIONE.ALTRO
                 txtDescrizione.Enabled = True
-            Case TIPO_LUOGO_INSTALLAZIONE.LOC_CONGLOBATO
+            Case TIPO_LUOGO_INSTALLAZIONE.Pareti
                 cmbREI.Enabled = True
                 chkClasse.Enabled = True
         End Select

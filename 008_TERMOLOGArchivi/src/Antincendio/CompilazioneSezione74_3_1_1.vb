@@ -27,10 +27,6 @@ Public Class CompilazioneSezione74_3_1_1
         <Description("In adiacenza alle pareti")> Pareti
         <Description("In copertura")> Copertura
         <Description("Non in adiacenza alle pareti o in copertura")> Altro
-        ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-        <System.ComponentModel.Browsable(False)> PROPRIO_IMPIANTO = 3
-        <System.ComponentModel.Browsable(False)> VANO_CONFINANTE = 4
-        <System.ComponentModel.Browsable(False)> LOC_CONGLOBATO = 5
     End Enum
 
 
