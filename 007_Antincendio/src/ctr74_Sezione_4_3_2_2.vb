@@ -28,7 +28,7 @@ Partial Public Class ctr74_Sezione_4_3_2_2
         txtPerimetro.Testo = "Perimetro del locale (Pl)"
         txtPerimetro.UnitàDiMisura = "m"
         ' The fields start disabled and are enabled only once an adjacent-room type other than
-        ' Sottostante is chosen.
+        ' Nessuno is chosen.
         txtPerimetro.Enabled = False
         Aggiungi(txtPerimetro)
 
@@ -104,7 +104,7 @@ Partial Public Class ctr74_Sezione_4_3_2_2
     End Sub
 
     ''' <summary>
-    ''' With no selection, or with Sottostante, perimeter, length and pressure stay disabled. Any
+    ''' With no selection, or with Nessuno, perimeter, length and pressure stay disabled. Any
     ''' other type enables all three.
     ''' </summary>
     Private Sub cmbLocaliContigui_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbLocaliContigui.SelectedIndexChanged
@@ -113,7 +113,7 @@ Partial Public Class ctr74_Sezione_4_3_2_2
             txtLunghezza.Enabled = False
             txtPressione.Enabled = False
         Else
-            Dim Sotto As Boolean = (cmbLocaliContigui.SelectedValue.Value = CompilazioneSezione74_3_3_2_2.TIPO_LOCALI_CONTIGUI.Sottostante)
+            Dim Sotto As Boolean = (cmbLocaliContigui.SelectedValue.Value = CompilazioneSezione74_3_3_2_2.TIPO_LOCALI_CONTIGUI.Nessuno)
 
             txtPerimetro.Enabled = Not Sotto
             txtLunghezza.Enabled = Not Sotto

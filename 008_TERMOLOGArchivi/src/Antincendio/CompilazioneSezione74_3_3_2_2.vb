@@ -18,8 +18,6 @@ Namespace Antincendio
             <ComponentModel.Description("Locali di pubblico spettacolo")> Pubblico
             <ComponentModel.Description("Ambienti soggetti ad affollamento superiore a 0,4 pers/mq")> Affollamento
             <ComponentModel.Description("Sistemi di vie di uscita")> Uscita
-            ' Named by the section forms of 007 (an earlier list), with their own new numbers.
-            <System.ComponentModel.Browsable(False)> Sottostante = 4
         End Enum
 
 #End Region
