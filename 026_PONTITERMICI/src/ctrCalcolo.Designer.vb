@@ -1,5 +1,6 @@
 ' The FEM panel's layout (its designer file is not in the part): the viewport filling the panel, the results grid
-' docked at the right, and the progress box (label, bar and cancel button) over the viewport while a calculation runs.
+' docked at the right, and the progress box (label, bar and cancel button) over the viewport while a calculation runs;
+' the hidden text control Stampa writes the report into.
 Partial Public Class ctrCalcolo
 
     Private Sub InitializeComponent()
@@ -16,6 +17,7 @@ Partial Public Class ctrCalcolo
         Me.ViewportLayout1 = New devDept.Eyeshot.Model()
         Me.PanelRisultati = New System.Windows.Forms.Panel()
         Me.gridRis = New Syncfusion.Windows.Forms.Grid.GridControl()
+        Me.textControl1 = New TXTextControl.TextControl()
         Me.PanelProgress.SuspendLayout()
         Me.PanelRisultati.SuspendLayout()
         Me.SuspendLayout()
@@ -68,8 +70,15 @@ Partial Public Class ctrCalcolo
         Me.gridRis.Dock = System.Windows.Forms.DockStyle.Fill
         Me.gridRis.Name = "gridRis"
         '
+        'textControl1
+        '
+        Me.textControl1.Size = New System.Drawing.Size(400, 300)
+        Me.textControl1.Name = "textControl1"
+        Me.textControl1.Visible = False
+        '
         'ctrCalcolo
         '
+        Me.Controls.Add(Me.textControl1)
         Me.Controls.Add(Me.PanelProgress)
         Me.Controls.Add(Me.ViewportLayout1)
         Me.Controls.Add(Me.PanelRisultati)
