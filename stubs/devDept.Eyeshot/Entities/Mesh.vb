@@ -50,7 +50,13 @@ Namespace devDept.Eyeshot.Entities
                 n.Y += (a.Z - b.Z) * (a.X + b.X)
                 n.Z += (a.X - b.X) * (a.Y + b.Y)
             Next
-            If n.Length = 0 Then Return Nothing
+            If n.Length = 0 Then
+                ' An outline that encloses no area (a layer of no thickness, drawn there and back) gets its points and no
+                ' triangles; its one normal is Z, the drawing plane's, for the extrusion.
+                Dim piatta As New Mesh(punti.Select(Function(p) New Point3D(p.X, p.Y, p.Z)).ToList(), New List(Of IndexTriangle), nature)
+                piatta.Normals = {New Vector3D(0, 0, 1)}
+                Return piatta
+            End If
             n.Normalize()
             Dim u As Vector3D = If(Math.Abs(n.X) < 0.9, Vector3D.Cross(n, Vector3D.AxisX), Vector3D.Cross(n, Vector3D.AxisY))
             u.Normalize()
