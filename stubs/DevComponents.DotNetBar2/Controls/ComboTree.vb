@@ -7,14 +7,26 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property Nodes As New List(Of DevComponents.AdvTree.Node)
 
         Public Event ButtonCustomClick As EventHandler
-        ' The custom button sits at the right end inside the box once made visible; it raises ButtonCustomClick.
+        ' The custom button sits inside the box, left of its drop-down arrow, once made visible; it raises ButtonCustomClick.
+        Private ReadOnly _bottoni As New List(Of System.Windows.Forms.Button)
         Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton()
 
         Private Function NewCustomButton() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
+            _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
         End Function
+
+        ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list.
+        Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Dim x As Integer = ClientSize.Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth
+            For Each b In _bottoni.Where(Function(c) c.Parent Is Me)
+                x -= b.Width
+                b.SetBounds(x, 0, b.Width, ClientSize.Height)
+            Next
+        End Sub
 
         ''' <summary>Refills the list from Nodes (each shown by its SelectedDisplayMember, else by its text).</summary>
         Public Sub RefreshItems()
@@ -65,8 +77,9 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton2()
 
         Private Function NewCustomButton2() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
+            _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
         End Function
 
