@@ -20,7 +20,8 @@ Namespace TriangleNet4.Geometry
         End Function
 
         Public Overrides Function GetHashCode() As Integer
-            Return X.GetHashCode() Xor (Y.GetHashCode() * 397)
+            ' A product of hashes would overflow (VB checks integer arithmetic): the pair's own hash.
+            Return (X, Y).GetHashCode()
         End Function
     End Class
 End Namespace
