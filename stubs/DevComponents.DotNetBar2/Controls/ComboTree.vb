@@ -36,6 +36,7 @@ Namespace DevComponents.DotNetBar.Controls
                 Items.Add(TestoNodo(n))
             Next
             EndUpdate()
+            If SelectedIndex < 0 AndAlso Nodes.Contains(_scelto) Then SelectedIndex = Nodes.IndexOf(_scelto)
         End Sub
 
         ' named by 021 (BonusFiscali/ctrSostituzione): the member of a node (a property name) whose value the box shows
@@ -49,19 +50,35 @@ Namespace DevComponents.DotNetBar.Controls
             Return Convert.ToString(p.GetValue(n, Nothing))
         End Function
 
+        ' A node chosen before it is among Nodes (a list filled after its choice) stays chosen, shown by its text, and is
+        ' the chosen one once it is there.
+        Private _scelto As DevComponents.AdvTree.Node
+
         Public Property SelectedNode As DevComponents.AdvTree.Node
             Get
-                Return If(SelectedIndex >= 0 AndAlso SelectedIndex < Nodes.Count, Nodes(SelectedIndex), Nothing)
+                If SelectedIndex >= 0 AndAlso SelectedIndex < Nodes.Count Then Return Nodes(SelectedIndex)
+                Return If(Nodes.Contains(_scelto), _scelto, Nothing)
             End Get
             Set(value As DevComponents.AdvTree.Node)
                 If Items.Count <> Nodes.Count Then RefreshItems()
+                _scelto = Nothing
                 SelectedIndex = Nodes.IndexOf(value)
+                If value IsNot Nothing AndAlso SelectedIndex < 0 Then
+                    _scelto = value
+                    Text = TestoNodo(value)
+                End If
             End Set
         End Property
 
         Protected Overrides Sub OnDropDown(e As EventArgs)
             If Items.Count <> Nodes.Count Then RefreshItems()
             MyBase.OnDropDown(e)
+        End Sub
+
+        ' A click fills the list first: the box opens only on a list that holds items.
+        Protected Overrides Sub OnMouseDown(e As System.Windows.Forms.MouseEventArgs)
+            If Items.Count <> Nodes.Count Then RefreshItems()
+            MyBase.OnMouseDown(e)
         End Sub
 
         ' The drop-down list closed.
