@@ -73,10 +73,12 @@ Namespace PontiTermici
         R = 7
         T = 8
         B = 9
-        Sinistra = 10
-        Destra = 11
-        Sopra = 12
-        Sotto = 13
+        ' the FEM calculation's names of the sides the wizard's conditions are set on: its flux on Sinistra is the outer
+        ' one, on Destra the inner one (whose coldest point is the mould check's), Sotto's temperature is fixed (ground)
+        Sinistra = Esterno
+        Destra = Interno
+        Sopra = Znr
+        Sotto = Terreno
     End Enum
 
     Public Enum E_TIPO_CONDIZIONE_AL_CONTORNO
