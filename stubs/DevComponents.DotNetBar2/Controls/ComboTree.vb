@@ -7,14 +7,26 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property Nodes As New List(Of DevComponents.AdvTree.Node)
 
         Public Event ButtonCustomClick As EventHandler
-        ' The custom button sits at the right end inside the box once made visible; it raises ButtonCustomClick.
+        ' The custom button sits inside the box, left of its drop-down arrow, once made visible; it raises ButtonCustomClick.
+        Private ReadOnly _bottoni As New List(Of System.Windows.Forms.Button)
         Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton()
 
         Private Function NewCustomButton() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
+            _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
         End Function
+
+        ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list.
+        Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
+            MyBase.OnLayout(e)
+            Dim x As Integer = ClientSize.Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth
+            For Each b In _bottoni.Where(Function(c) c.Parent Is Me)
+                x -= b.Width
+                b.SetBounds(x, 0, b.Width, ClientSize.Height)
+            Next
+        End Sub
 
         ''' <summary>Refills the list from Nodes (each shown by its SelectedDisplayMember, else by its text).</summary>
         Public Sub RefreshItems()
@@ -24,6 +36,7 @@ Namespace DevComponents.DotNetBar.Controls
                 Items.Add(TestoNodo(n))
             Next
             EndUpdate()
+            If SelectedIndex < 0 AndAlso Nodes.Contains(_scelto) Then SelectedIndex = Nodes.IndexOf(_scelto)
         End Sub
 
         ' named by 021 (BonusFiscali/ctrSostituzione): the member of a node (a property name) whose value the box shows
@@ -37,19 +50,35 @@ Namespace DevComponents.DotNetBar.Controls
             Return Convert.ToString(p.GetValue(n, Nothing))
         End Function
 
+        ' A node chosen before it is among Nodes (a list filled after its choice) stays chosen, shown by its text, and is
+        ' the chosen one once it is there.
+        Private _scelto As DevComponents.AdvTree.Node
+
         Public Property SelectedNode As DevComponents.AdvTree.Node
             Get
-                Return If(SelectedIndex >= 0 AndAlso SelectedIndex < Nodes.Count, Nodes(SelectedIndex), Nothing)
+                If SelectedIndex >= 0 AndAlso SelectedIndex < Nodes.Count Then Return Nodes(SelectedIndex)
+                Return If(Nodes.Contains(_scelto), _scelto, Nothing)
             End Get
             Set(value As DevComponents.AdvTree.Node)
                 If Items.Count <> Nodes.Count Then RefreshItems()
+                _scelto = Nothing
                 SelectedIndex = Nodes.IndexOf(value)
+                If value IsNot Nothing AndAlso SelectedIndex < 0 Then
+                    _scelto = value
+                    Text = TestoNodo(value)
+                End If
             End Set
         End Property
 
         Protected Overrides Sub OnDropDown(e As EventArgs)
             If Items.Count <> Nodes.Count Then RefreshItems()
             MyBase.OnDropDown(e)
+        End Sub
+
+        ' A click fills the list first: the box opens only on a list that holds items.
+        Protected Overrides Sub OnMouseDown(e As System.Windows.Forms.MouseEventArgs)
+            If Items.Count <> Nodes.Count Then RefreshItems()
+            MyBase.OnMouseDown(e)
         End Sub
 
         ' The drop-down list closed.
@@ -65,8 +94,9 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton2()
 
         Private Function NewCustomButton2() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
+            _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
         End Function
 
