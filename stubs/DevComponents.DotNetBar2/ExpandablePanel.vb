@@ -42,6 +42,7 @@ Namespace DevComponents.DotNetBar
             End Get
             Set(value As Integer)
                 _titleHeight = value
+                If Not _expanded Then Height = value
                 Invalidate()
             End Set
         End Property
