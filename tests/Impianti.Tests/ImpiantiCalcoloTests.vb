@@ -337,6 +337,62 @@ Public Class ImpiantiCalcoloTests
         End Using
     End Sub
 
+    ' A tee placed with its ribbon tool splits the drawn plant into two radiator branches: the pipe from the generator
+    ' ends on the tee's run, one radiator's pipe leaves the run's other end, the other's the branch. The calculation
+    ' gives each branch its radiator's flow and the tee their sum.
+    <Fact>
+    Public Sub ImpiantoConT_PortateDeiRami()
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "impt_" & Guid.NewGuid.ToString("N"))).FullName
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(db))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim id = New clRadiatore With {.Marca = "Esempio", .Modello = "Alluminio 600", .Qn = 110, .n = 1.3, .a = 60, .c = 8, .d = 10}.writeOnDB(Nothing, False)
+        Using f As New frmMainImpianti
+            Dim ig = CType(GetType(frmMainImpianti).GetProperty("Ig1", flags).GetValue(f), TERMOLOG.IG.IG)
+            ig.OttimizzaPerImpianti = True
+            Dim imp = ig.pImpianto
+            imp.default_id_radiatore = id
+            ig.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.IG_PT_DISEGNA_GENERATORE)
+            ig.Aggiungi_Impianto_Generatore(-5, 0)
+            imp.collOggetti.OfType(Of clGeneratore)().Single().istanzaDisegno.Tf = 70
+            GetType(frmMainImpianti).GetMethod("btnImpianto_T_Click", flags).Invoke(f, {Nothing, EventArgs.Empty})
+            ig.Aggiungi_Impianto_T(0, 0) ' its click: the run from (0, 0) to (0.4, 0), the branch up to (0.2, 0.2)
+            Dim tee = imp.collOggetti.OfType(Of clT)().Single()
+            Dim tratti = {New PointF() {New PointF(-5, 0), New PointF(0, 0)}, New PointF() {New PointF(0.4, 0), New PointF(5, 0)}, New PointF() {New PointF(0.2, 0.2), New PointF(0.2, 5)}}
+            For Each tratto In tratti
+                GetType(frmMainImpianti).GetMethod("btnImpianto_Tubo_Normale_Click", flags).Invoke(f, {Nothing, EventArgs.Empty})
+                ig.pListaCLIC = tratto.ToList()
+                GetType(TERMOLOG.IG.IG).GetMethod("D2DImpianto_eMouseUp", flags).Invoke(ig, {Nothing, New Bralerex.XCAD2D.D2D.Entities.D2DMouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+            Next
+            Dim carichi = {1000.0F, 600.0F}
+            For i = 0 To 1
+                ig.Aggiungi_Impianto_Radiatore(tratti(i + 1)(1).X, tratti(i + 1)(1).Y)
+                imp.collLocali.Add(New clLocaleImpianti With {.GUID = "L" & i, .NomeLocale = "Locale " & i, .Watt = carichi(i), .TempInterna = 20})
+                imp.collOggetti.OfType(Of clRadiatore)().Last().GUID_Locale = "L" & i
+            Next
+            ig.Aggiorna(True)
+            Assert.Equal(3, tee.istanzaDisegno.Porte.Count) ' its drawing gives the tee its run's two ends and its branch
+            ig.Impianti_EliminaRisultati()
+            ig.Impianti_EliminaTubiNulli()
+            ig.Impianti_AggiornaAreePannelli()
+            imp.RicalcolaCodici()
+            ig.pCalcoliImpianto = New clCalcoliImpianto(imp)
+            ig.pCalcoliImpianto.CreaGeneratoreVirtuale()
+            ig.pCalcoliImpianto.calcolo_CreaAlbero(False)
+            ig.pCalcoliImpianto.EffettuaCalcoloCompleto(imp.Usa442, True, False, False)
+            ig.pCalcoliImpianto.EliminaGeneratoreVirtuale()
+            Dim radiatori = imp.collOggetti.OfType(Of clRadiatore)().ToList()
+            Dim tubi = imp.collOggetti.OfType(Of clTubo)().ToList()
+            For i = 0 To 1
+                Assert.Equal(carichi(i) / 10 / 1.163, radiatori(i).istanzaCalcolo.Portata, 1)
+                Assert.Equal(carichi(i) / 10 / 1.163, tubi(i + 1).istanzaCalcolo.Portata, 1)
+            Next
+            Assert.Equal(1600 / 10 / 1.163, tee.istanzaCalcolo.Portata, 1)
+            Assert.Equal(1600 / 10 / 1.163, tubi(0).istanzaCalcolo.Portata, 1)
+        End Using
+    End Sub
+
     Private Shared Iterator Function FindAll(c As Control) As IEnumerable(Of Control)
         For Each x As Control In c.Controls
             Yield x

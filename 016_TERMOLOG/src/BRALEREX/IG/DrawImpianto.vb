@@ -487,7 +487,8 @@ Namespace TERMOLOG.IG
                     Case clClasseBase.E_TIPO_OGGETTO.VALVOLA_3_VIE_MAN
                         Exit Sub
 
-                    Case clClasseBase.E_TIPO_OGGETTO.VALVOLA_SHUNT
+                    ' A valve is drawn as the shunt valve: the bowtie between two stubs, two ports.
+                    Case clClasseBase.E_TIPO_OGGETTO.VALVOLA_SHUNT, clClasseBase.E_TIPO_OGGETTO.VALVOLA
                         w = 0.15 * scala
                         h = w / 2
                         Dim ch As Single
@@ -554,10 +555,94 @@ Namespace TERMOLOG.IG
                         angolo = 0
 
 
+                    Case clClasseBase.E_TIPO_OGGETTO.CURVA
+                        Dim ch As Single
+                        ch = 0.2 * scala
+
+                        ' Two legs at a right angle: the first from the given origin (the rotation
+                        ' pivot) to the corner on its right, the second from the corner upwards.
+                        Dim d3d As New D2DLine(New D2DPoint(ox, oy, dp), New D2DPoint(ox + ch, oy, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+                        d3d = New D2DLine(New D2DPoint(ox + ch, oy, dp), New D2DPoint(ox + ch, oy - ch, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+
+                        DisegnaPallino(oggetton, ox, oy, dpn, scala)
+                        DisegnaPallino(oggetton, ox + ch, oy - ch, dpn, scala)
+
+                        If p_Rotazione <> 0 Then
+                            For Each Ii As D2DShapeBase In oggetton.BaseShapes()
+                                Dim Rotate As New RotationFromPoint(p_Rotazione, ox, oy, nmDesigner2DStatus.MULTISELECT, 0)
+                                Ii.ApplyTransformation(Rotate)
+                            Next
+                        End If
+
+                        ' Ports: the first leg's start (the origin), then the second leg's end.
+                        Porte.Clear()
+                        Dim nk As New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(0), D2DLine).LeftPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(0), D2DLine).LeftPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(1), D2DLine).RightPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(1), D2DLine).RightPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = Nothing
+
+                        xt = ox + ch
+                        yt = oy
+                        angolo = 0
+
+                    Case clClasseBase.E_TIPO_OGGETTO.T
+                        Dim ch As Single
+                        ch = 0.2 * scala
+
+                        ' The run goes right from the given origin (the rotation pivot) for 2 ch; the
+                        ' branch rises ch from its middle.
+                        Dim d3d As New D2DLine(New D2DPoint(ox, oy, dp), New D2DPoint(ox + 2 * ch, oy, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+                        d3d = New D2DLine(New D2DPoint(ox + ch, oy, dp), New D2DPoint(ox + ch, oy - ch, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+
+                        DisegnaPallino(oggetton, ox, oy, dpn, scala)
+                        DisegnaPallino(oggetton, ox + 2 * ch, oy, dpn, scala)
+                        DisegnaPallino(oggetton, ox + ch, oy - ch, dpn, scala)
+
+                        If p_Rotazione <> 0 Then
+                            For Each Ii As D2DShapeBase In oggetton.BaseShapes()
+                                Dim Rotate As New RotationFromPoint(p_Rotazione, ox, oy, nmDesigner2DStatus.MULTISELECT, 0)
+                                Ii.ApplyTransformation(Rotate)
+                            Next
+                        End If
+
+                        ' Ports: the run's two ends (the origin first), then the branch's end.
+                        Porte.Clear()
+                        Dim nk As New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(0), D2DLine).LeftPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(0), D2DLine).LeftPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(0), D2DLine).RightPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(0), D2DLine).RightPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(1), D2DLine).RightPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(1), D2DLine).RightPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = Nothing
+
+                        xt = ox + ch
+                        yt = oy
+                        angolo = 0
+
                     ' Draws nothing and leaves the Select with Porte, xt, yt and angolo unchanged.
                     Case clClasseBase.E_TIPO_OGGETTO.VUOTO_STRUMENTALE
 
-                    Case clClasseBase.E_TIPO_OGGETTO.VALVOLA_4_VIE
+                    ' A tap is drawn as this valve with its handle: two ports, as the pipe it sits on.
+                    Case clClasseBase.E_TIPO_OGGETTO.VALVOLA_4_VIE, clClasseBase.E_TIPO_OGGETTO.RUBINETTO
                         w = 0.15 * scala
                         h = w / 2
                         Dim ch As Single

@@ -350,7 +350,7 @@ Partial Public Class IG
 
         Dim VentilConvettore1 As New Archivi.clT
 
-        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TO_T
+        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.T
         VentilConvettore1.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
         VentilConvettore1.istanzaDisegno.Commento = ""
         VentilConvettore1.istanzaDisegno.x = x
@@ -437,7 +437,7 @@ Partial Public Class IG
 
         Dim VentilConvettore1 As New Archivi.clValvola
 
-        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TO_VALVOLA
+        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.VALVOLA
 
         VentilConvettore1.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
         VentilConvettore1.istanzaDisegno.Commento = ""
@@ -480,7 +480,7 @@ Partial Public Class IG
 
         Dim VentilConvettore1 As New Archivi.clCollega
 
-        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TO_COLLEGA
+        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.COLLEGA
         VentilConvettore1.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
         VentilConvettore1.istanzaDisegno.Commento = "G=[g] ; H=[h]"
         VentilConvettore1.istanzaDisegno.x = x
@@ -530,7 +530,7 @@ Partial Public Class IG
 
         Dim VentilConvettore1 As New Archivi.clProviene
 
-        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.TO_PROVIENE
+        VentilConvettore1.TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.PROVIENE
         VentilConvettore1.istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome
         VentilConvettore1.istanzaDisegno.Commento = "G=[g] ; H=[h]"
         VentilConvettore1.istanzaDisegno.x = x

@@ -1113,7 +1113,7 @@ Namespace TERMOLOG.IG.Disegno
 
                                 'SE L'OGGETTO è COLLEGA MONTANTE/DISCENDENTE
 
-                            Case clClasseBase.E_TIPO_OGGETTO.COLLEGA_VERTICALE
+                            Case clClasseBase.E_TIPO_OGGETTO.COLLEGA
                                 px = oxz + oggetto.istanzaDisegno.Punti(0).X * scala
                                 py = oyz - oggetto.istanzaDisegno.Punti(0).Y * scala
 
