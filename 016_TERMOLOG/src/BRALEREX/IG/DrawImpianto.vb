@@ -638,6 +638,51 @@ Namespace TERMOLOG.IG
                         yt = oy
                         angolo = 0
 
+                    Case clClasseBase.E_TIPO_OGGETTO.COLLEGA, clClasseBase.E_TIPO_OGGETTO.PROVIENE
+                        Dim ch As Single
+                        ch = 0.2 * scala
+                        w = 0.1 * scala
+
+                        ' A stub right from the given origin (the rotation pivot, the one port) to a
+                        ' mark: a square for the riser link, a triangle for where it comes from.
+                        Dim d3d As New D2DLine(New D2DPoint(ox, oy, dp), New D2DPoint(ox + ch, oy, dp), dp)
+                        d3d.LeftPoint.Visible = False : d3d.RightPoint.Visible = False
+                        oggetton.BaseShapes.Add(d3d)
+
+                        po = New List(Of D2DPoint)
+                        po.Add(New D2DPoint(ox + ch, oy - w, dp))
+                        po.Add(New D2DPoint(ox + ch + 2 * w, oy - w, dp))
+                        If TipoOggetto = clClasseBase.E_TIPO_OGGETTO.COLLEGA Then
+                            po.Add(New D2DPoint(ox + ch + 2 * w, oy + w, dp))
+                            po.Add(New D2DPoint(ox + ch, oy + w, dp))
+                        Else
+                            po.Add(New D2DPoint(ox + ch + w, oy + w, dp))
+                        End If
+                        p2d = New D2DPolyLine(po, dp)
+                        p2d.Closed = True
+                        p2d.Sensibile = False
+                        oggetton.BaseShapes.Add(p2d)
+
+                        DisegnaPallino(oggetton, ox, oy, dpn, scala)
+
+                        If p_Rotazione <> 0 Then
+                            For Each Ii As D2DShapeBase In oggetton.BaseShapes()
+                                Dim Rotate As New RotationFromPoint(p_Rotazione, ox, oy, nmDesigner2DStatus.MULTISELECT, 0)
+                                Ii.ApplyTransformation(Rotate)
+                            Next
+                        End If
+
+                        Porte.Clear()
+                        Dim nk As New clPorta
+                        nk.x = ((CType(oggetton.BaseShapes(0), D2DLine).LeftPoint.X - oxz) / scala)
+                        nk.y = -((CType(oggetton.BaseShapes(0), D2DLine).LeftPoint.Y - oyz) / scala)
+                        Porte.Add(nk)
+                        nk = Nothing
+
+                        xt = ox + ch + 2 * w
+                        yt = oy
+                        angolo = 0
+
                     ' Draws nothing and leaves the Select with Porte, xt, yt and angolo unchanged.
                     Case clClasseBase.E_TIPO_OGGETTO.VUOTO_STRUMENTALE
 
