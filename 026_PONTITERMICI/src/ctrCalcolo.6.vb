@@ -46,11 +46,11 @@ Partial Public Class ctrCalcolo
             If bolo_scelto.Numerico AndAlso ilPonte.PersonalizzaCalcoloPSI = True Then
                 nU = bolo_scelto.U
                 Select Case bolo_scelto.Tipo
-                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Perimetrale
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.ESTERNO
                         lIntN += bolo_scelto.L * nU
-                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Interpiano
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.INTERNO
                         lIntI += bolo_scelto.L * nU
-                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Fondazione
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.TERRENO
                         ' With a zero perimeter the foundation segment adds nothing.
                         If ilPonte.PerimetroPavimento <> 0 Then
                             ' The foundation uses A / (P/2) as a characteristic width. Example: A
@@ -71,7 +71,7 @@ Partial Public Class ctrCalcolo
                 bolo_scelto.Descrizione = Descrizione
 
                 Select Case bolo_scelto.Tipo
-                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.Perimetrale
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.ESTERNO
                         lIntN += bolo_scelto.L * nU
                         ' These side sums are read only by the unheated-space PSI formulas.
                         Select Case bolo_scelto.Verso
@@ -80,7 +80,7 @@ Partial Public Class ctrCalcolo
                             Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.T
                                 u_t += bolo_scelto.L * nU
                         End Select
-                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Interpiano
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.INTERNO
                         lIntI += bolo_scelto.L * nU
                         Select Case bolo_scelto.Verso
                             Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.B
@@ -88,7 +88,7 @@ Partial Public Class ctrCalcolo
                             Case TERMOLOG.Archivi.PontiTermici.E_POSIZIONE.T
                                 u_t2 += bolo_scelto.L * nU
                         End Select
-                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.di_Fondazione
+                    Case TERMOLOG.Archivi.PontiTermici.E_TIPO_SEGMENTO_MISURA.TERRENO
                         If ilPonte.PerimetroPavimento <> 0 Then
                             lIntI += 0.5 * (ilPonte.AreaPavimento / (0.5 * ilPonte.PerimetroPavimento)) * nU
                             lIntN += 0.5 * (ilPonte.SpessorePareteSuPavimento + ilPonte.AreaPavimento / (0.5 * ilPonte.PerimetroPavimento)) * nU

@@ -1,35 +1,44 @@
-' Stand-in for Meta.Numerics.Matrices.SparseSquareMatrix: a sparse square matrix (MathNet.Numerics storage)
-' solved iteratively by BiCgStab with an ILU(0) preconditioner.
-Imports MathNet.Numerics.LinearAlgebra
-Imports MathNet.Numerics.LinearAlgebra.Double.Solvers
-Imports MathNet.Numerics.LinearAlgebra.Solvers
+' Stand-in for Meta.Numerics.Matrices.SparseSquareMatrix: a sparse square matrix whose entries are gathered row by row
+' and built once into compressed column storage when solved, by CSparse's sparse LU (minimum degree ordering).
+Imports CSparse
+Imports CSparse.Double.Factorization
+Imports CSparse.Storage
 
 Namespace Meta.Numerics.Matrices
     Public Class SparseSquareMatrix
-        Private ReadOnly valori As Matrix(Of Double)
+        Private ReadOnly righe As Dictionary(Of Integer, Double)()
 
         Public Sub New(dimension As Integer)
-            valori = Matrix(Of Double).Build.Sparse(dimension, dimension)
+            ReDim righe(dimension - 1)
+            For i As Integer = 0 To dimension - 1
+                righe(i) = New Dictionary(Of Integer, Double)
+            Next
         End Sub
 
         Default Public Property Item(row As Integer, column As Integer) As Double
             Get
-                Return valori(row, column)
+                Dim v As Double
+                righe(row).TryGetValue(column, v)
+                Return v
             End Get
             Set(value As Double)
-                valori(row, column) = value
+                righe(row)(column) = value
             End Set
         End Property
 
-        ' Throws when the iteration does not converge.
+        ' Throws when the matrix is singular.
         Public Function Solve(rhs As ColumnVector) As ColumnVector
-            Dim x = Vector(Of Double).Build.Dense(valori.RowCount)
-            Dim monitor As New Iterator(Of Double)(New IterationCountStopCriterion(Of Double)(Math.Max(1000, 10 * valori.RowCount)),
-                                                   New ResidualStopCriterion(Of Double)(0.000000000001),
-                                                   New DivergenceStopCriterion(Of Double)())
-            Call New BiCgStab().Solve(valori, rhs.Valori, x, monitor, New ILU0Preconditioner())
-            If monitor.Status <> IterationStatus.Converged Then Throw New ArithmeticException("The iteration did not converge.")
-            Return New ColumnVector(x)
+            Dim n As Integer = righe.Length
+            Dim coo As New CoordinateStorage(Of Double)(n, n, righe.Sum(Function(r) r.Count))
+            For i As Integer = 0 To n - 1
+                For Each e In righe(i)
+                    coo.At(i, e.Key, e.Value)
+                Next
+            Next
+            Dim lu = SparseLU.Create(CompressedColumnStorage(Of Double).OfIndexed(coo), ColumnOrdering.MinimumDegreeAtPlusA, 1.0)
+            Dim x(n - 1) As Double
+            lu.Solve(rhs.ToArray(), x)
+            Return New ColumnVector(MathNet.Numerics.LinearAlgebra.Vector(Of Double).Build.Dense(x))
         End Function
     End Class
 End Namespace

@@ -64,8 +64,9 @@ Public Class WizardBridgeTests
         End Using
     End Sub
 
-    ' FEM calculation (past the licence check, as frmMain's Calcolo tab runs it): the wall-with-pillar bridge gets its Ψ,
-    ' and the report written from the shipped template holds it
+    ' FEM calculation (past the licence check, as frmMain's Calcolo tab runs it): the wall-with-pillar bridge (the concrete
+    ' pillar through the shipped wall) gets its Ψ within the wait, of the order of a 1-D estimate (about 0,9 W/mK), and the
+    ' report written from the shipped template holds it
     <Fact>
     Public Sub PillarBridgeCalculatedAndReported()
         TERMOLOG.Archivi.Globale.ilPonte = PonteDalWizard("btnPareteConPilastro")
@@ -79,12 +80,13 @@ Public Class WizardBridgeTests
             Dim finito = False
             AddHandler c.CalcoloTerminato, Sub() finito = True
             c.New_Load()
-            Dim fine = Now.AddSeconds(480)
+            Dim fine = Now.AddSeconds(90)
             Do Until finito OrElse Now > fine
                 Application.DoEvents() : Threading.Thread.Sleep(20)
             Loop
             Dim psi = TERMOLOG.Archivi.Globale.ilPonte.CalcoloPSI
             Assert.True(psi.L2D > 0 AndAlso Not Double.IsInfinity(psi.L2D), "L2D " & psi.L2D)
+            Assert.InRange(psi.PsiE, 0.6, 1.4)
             Dim relazione = c.Stampa()
             Assert.True(IO.File.Exists(relazione))
             Dim testo = CType(Campo(c, "textControl1"), TXTextControl.TextControl).Text
