@@ -110,6 +110,15 @@ Namespace DevComponents.DotNetBar.Controls
             _indicePrecedente = SelectedIndex
             MyBase.OnSelectedIndexChanged(e)
             Invalidate()
+            ' The text part shows the chosen item from its start (Mono leaves the caret at its end, showing a long item's tail).
+            If DropDownStyle <> System.Windows.Forms.ComboBoxStyle.DropDownList AndAlso IsHandleCreated Then [Select](0, 0)
+        End Sub
+
+        ' Escape closes the list and leaves the choice as it was, as in the real control: Mono's text part forgets the chosen
+        ' index on any character it gets, so the Escape character does not reach it.
+        Protected Overrides Sub OnKeyPress(e As System.Windows.Forms.KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If e.KeyChar = ChrW(27) Then e.Handled = True
         End Sub
     End Class
 End Namespace

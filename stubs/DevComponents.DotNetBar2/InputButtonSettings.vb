@@ -12,6 +12,19 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property DisplayPosition As Integer
         Public Property Tooltip As String
+            Get
+                Return _tooltip
+            End Get
+            Set(value As String)
+                _tooltip = value
+                Aggiorna()
+            End Set
+        End Property
+        Private _tooltip As String
+
+        Private Sub Aggiorna()
+            If TypeOf _owner Is TextBoxX Then DirectCast(_owner, TextBoxX).AggiornaPulsanti()
+        End Sub
         Public Property SymbolColor As System.Drawing.Color
         Public Property SymbolSet As eSymbolSet
         Public Property Shortcut As eShortcut
@@ -21,9 +34,11 @@ Namespace DevComponents.DotNetBar.Controls
                 Return _button.Visible
             End Get
             Set(value As Boolean)
-                ' The button joins the box only once shown, so a box without buttons stays a plain text box.
-                If value AndAlso _button.Parent Is Nothing Then _owner.Controls.Add(_button)
+                ' The button joins the box only once shown, so a box without buttons stays a plain text box; a TextBoxX keeps
+                ' it in its frame.
+                If value AndAlso _button.Parent Is Nothing AndAlso Not TypeOf _owner Is TextBoxX Then _owner.Controls.Add(_button)
                 _button.Visible = value
+                Aggiorna()
             End Set
         End Property
 
@@ -33,6 +48,7 @@ Namespace DevComponents.DotNetBar.Controls
             End Get
             Set(value As System.Drawing.Image)
                 _button.Image = value
+                Aggiorna()
             End Set
         End Property
 
@@ -42,6 +58,7 @@ Namespace DevComponents.DotNetBar.Controls
             End Get
             Set(value As String)
                 _button.Text = value
+                Aggiorna()
             End Set
         End Property
 
@@ -54,6 +71,7 @@ Namespace DevComponents.DotNetBar.Controls
                 _symbol = value
                 Dim code As Integer
                 If Integer.TryParse(value, code) Then _button.Text = ChrW(code)
+                Aggiorna()
             End Set
         End Property
     End Class

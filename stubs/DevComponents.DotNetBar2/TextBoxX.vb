@@ -49,22 +49,97 @@ Namespace DevComponents.DotNetBar.Controls
             If AutoSelectAll Then SelectAll()
         End Sub
 
-        ' The custom buttons sit at the right end inside the box once their settings make them visible; the first raises ButtonCustomClick, the second ButtonCustom2Click.
+        ' The custom buttons stand in the box's frame at its right end, as in the real control: the text keeps clear of them
+        ' (WM_NCCALCSIZE), each is drawn there with its image and its caption (its text, else its tooltip, in the place of the
+        ' image the stand-in has only blank) and a click on the first raises ButtonCustomClick, on the second ButtonCustom2Click.
         Private Function NewCustomButton(index As Integer) As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Dock = System.Windows.Forms.DockStyle.Right, .Width = 20, .Cursor = System.Windows.Forms.Cursors.Default}
-            If index = 0 Then AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
-            If index = 1 Then AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
-            Return New InputButtonSettings(Me, b)
+            Return New InputButtonSettings(Me, New System.Windows.Forms.Button With {.Visible = False})
         End Function
+
+        Private Function Pulsanti() As List(Of KeyValuePair(Of InputButtonSettings, System.Drawing.Rectangle))
+            Dim elenco As New List(Of KeyValuePair(Of InputButtonSettings, System.Drawing.Rectangle))
+            Dim bordo As Integer = If(BorderStyle = System.Windows.Forms.BorderStyle.None, 0, 2)
+            Dim destra As Integer = Width - bordo
+            For Each p In {ButtonCustom2, ButtonCustom}
+                If p Is Nothing OrElse Not p.Visible Then Continue For
+                Dim testo As String = Didascalia(p)
+                Dim larghezza As Integer = Math.Max(20, Height - 2 * bordo)
+                If testo <> "" Then larghezza = Math.Max(larghezza, System.Windows.Forms.TextRenderer.MeasureText(testo, FontPulsanti).Width + 6)
+                larghezza = Math.Min(larghezza, Width \ 2)
+                destra -= larghezza
+                elenco.Add(New KeyValuePair(Of InputButtonSettings, System.Drawing.Rectangle)(p, New System.Drawing.Rectangle(destra, bordo, larghezza, Height - 2 * bordo)))
+            Next
+            Return elenco
+        End Function
+
+        Private Shared Function Didascalia(p As InputButtonSettings) As String
+            Return If(Not String.IsNullOrEmpty(p.Text), p.Text, If(p.Tooltip, ""))
+        End Function
+
+        Private ReadOnly Property FontPulsanti As System.Drawing.Font
+            Get
+                Return System.Drawing.SystemFonts.DefaultFont
+            End Get
+        End Property
+
+        ' A button shown, hidden or changed: the frame is measured again, then the text laid out in what is left.
+        Friend Sub AggiornaPulsanti()
+            If Not IsHandleCreated Then Return
+            UpdateStyles()
+            BeginInvoke(New Action(Sub() OnSizeChanged(EventArgs.Empty)))
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            If Pulsanti().Count > 0 Then AggiornaPulsanti()
+        End Sub
 
         ' The watermark: drawn greyed over the empty box while it has no focus.
         Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
+            If m.Msg = &H83 Then
+                ' WM_NCCALCSIZE: the client area (its first rectangle) ends where the buttons begin
+                MyBase.WndProc(m)
+                Dim larghezza As Integer = Pulsanti().Sum(Function(p) p.Value.Width)
+                If larghezza > 0 Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, 8, System.Runtime.InteropServices.Marshal.ReadInt32(m.LParam, 8) - larghezza)
+                Return
+            End If
             MyBase.WndProc(m)
+            If m.Msg = &H85 Then DisegnaPulsanti(m)
+            If m.Msg = &HA2 Then
+                ' WM_NCLBUTTONUP, at a point of the screen
+                Dim punto As System.Drawing.Point = PointToClient(New System.Drawing.Point(CInt(m.LParam.ToInt64() And &HFFFF), CInt((m.LParam.ToInt64() >> 16) And &HFFFF)))
+                Dim bordo As Integer = If(BorderStyle = System.Windows.Forms.BorderStyle.None, 0, 2)
+                punto.Offset(bordo, bordo)
+                For Each p In Pulsanti()
+                    If Not p.Value.Contains(punto) OrElse Not Enabled Then Continue For
+                    If p.Key Is ButtonCustom Then RaiseEvent ButtonCustomClick(Me, EventArgs.Empty) Else RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
+                Next
+            End If
             If m.Msg = &HF AndAlso WatermarkEnabled AndAlso WatermarkText <> "" AndAlso Text = "" AndAlso Not Focused Then
                 Using g As System.Drawing.Graphics = CreateGraphics()
                     System.Windows.Forms.TextRenderer.DrawText(g, WatermarkText, If(WatermarkFont, Font), ClientRectangle, System.Drawing.SystemColors.GrayText, System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.Left)
                 End Using
             End If
+        End Sub
+
+        ' WM_NCPAINT: the frame is drawn through Mono's own painting of non-client areas (XplatUI, not public).
+        Private Sub DisegnaPulsanti(m As System.Windows.Forms.Message)
+            Dim pulsanti = Me.Pulsanti()
+            If pulsanti.Count = 0 Then Return
+            Dim xplat As Type = GetType(System.Windows.Forms.Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+            Dim inizio = xplat?.GetMethod("PaintEventStart", System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.NonPublic)
+            Dim fine = xplat?.GetMethod("PaintEventEnd", System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.NonPublic)
+            If inizio Is Nothing OrElse fine Is Nothing Then Return
+            Dim argomenti As Object() = {m, Handle, False}
+            Dim pe = TryCast(inizio.Invoke(Nothing, argomenti), System.Windows.Forms.PaintEventArgs)
+            If pe Is Nothing Then Return
+            For Each p In pulsanti
+                System.Windows.Forms.ControlPaint.DrawButton(pe.Graphics, p.Value, If(Enabled, System.Windows.Forms.ButtonState.Normal, System.Windows.Forms.ButtonState.Inactive))
+                If p.Key.Image IsNot Nothing Then pe.Graphics.DrawImage(p.Key.Image, p.Value.X + (p.Value.Width - p.Key.Image.Width) \ 2, p.Value.Y + (p.Value.Height - p.Key.Image.Height) \ 2)
+                System.Windows.Forms.TextRenderer.DrawText(pe.Graphics, Didascalia(p.Key), FontPulsanti, p.Value, If(Enabled, System.Drawing.SystemColors.ControlText, System.Drawing.SystemColors.GrayText),
+                    System.Windows.Forms.TextFormatFlags.HorizontalCenter Or System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.EndEllipsis)
+            Next
+            fine.Invoke(Nothing, {argomenti(0), Handle, False, pe})
         End Sub
 
         ' named by part 028 (solar)
