@@ -30,10 +30,12 @@ Namespace Controlli
         Public Sub AggiungiColonna(ByVal col As GridColumn)
             Colonne.Add(col)
             ColCount = Colonne.Count
+            ' the width and visibility set before joining the grid (read before, as after it they read the grid's)
+            Dim larghezza As Integer = col.Width, nascosta As Boolean = col.Hidden
             col.Griglia = Me
             col.Indice = ColCount
-            col.Width = col.Width
-            col.Hidden = col.Hidden
+            col.Width = larghezza
+            col.Hidden = nascosta
             With ColStyles(ColCount)
                 .HorizontalAlignment = col.HorizontalAlignment
                 Select Case col.CellType
