@@ -1,7 +1,9 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridModel (continued): moving a row to another place, the rows between closing up
+' (the formulas' row references follow their rows)
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridModel
         Friend Sub MoveRow(from As Integer, dest As Integer)
+            SpostaRiferimenti(Function(r) If(r = from, dest, If(from < dest AndAlso r > from AndAlso r <= dest, r - 1, If(dest < from AndAlso r >= dest AndAlso r < from, r + 1, r))))
             Dim moved As New Dictionary(Of Long, GridStyleInfo)
             For Each kv In _cells
                 Dim r As Integer = CInt(kv.Key >> 32)

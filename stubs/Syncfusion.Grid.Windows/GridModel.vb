@@ -79,8 +79,10 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Set
         End Property
 
-        ' Moves the rows from 'first' on by 'shift' (down when positive); the rows moved over are dropped.
+        ' Moves the rows from 'first' on by 'shift' (down when positive); the rows moved over are dropped. The row
+        ' references of the formulas ("=J5*K5") follow their rows, as in a spreadsheet; one to a dropped row reads #REF!.
         Friend Sub MoveRows(first As Integer, shift As Integer)
+            SpostaRiferimenti(Function(r) If(r >= first, r + shift, If(shift < 0 AndAlso r >= first + shift, -1, r)))
             Dim moved As New Dictionary(Of Long, GridStyleInfo)
             For Each kv In _cells
                 Dim r As Integer = CInt(kv.Key >> 32)
@@ -96,6 +98,15 @@ Namespace Syncfusion.Windows.Forms.Grid
                 _cells(kv.Key) = kv.Value
             Next
             RowCount = Math.Max(0, _rowCount + shift)
+        End Sub
+
+        ' Rewrites the row of each cell reference in the formula cells by the map (a row mapped to -1 is gone).
+        Friend Sub SpostaRiferimenti(mappa As Func(Of Integer, Integer))
+            For Each cella In _cells.Values
+                If cella.Text Is Nothing OrElse Not cella.Text.StartsWith("=") Then Continue For
+                cella.Text = System.Text.RegularExpressions.Regex.Replace(cella.Text, "(?<![A-Za-z0-9_])([A-Za-z]{1,3})(\d+)(?![A-Za-z0-9_(])",
+                    Function(m) If(mappa(CInt(m.Groups(2).Value)) < 0, "#REF!", m.Groups(1).Value & mappa(CInt(m.Groups(2).Value))))
+            Next
         End Sub
 
         ' Moves the columns from 'first' on by 'shift' (right when positive); the columns moved over are dropped.

@@ -37,7 +37,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property CellTipText As String = ""
         Public Property Format As String = ""
         Public ReadOnly Property ValidateValue As New GridCellValidateValueInfo
-        Public Property TextMargins As New GridMarginsInfo
+        ' one pixel of text margin left and right, as the real grid's standard style has
+        Public Property TextMargins As New GridMarginsInfo(1, 0, 1, 0)
         Public Property BorderMargins As New GridMarginsInfo
         Public ReadOnly Property CurrencyEdit As New GridCurrencyEditInfo
         Public Property AutoSize As Boolean
