@@ -160,7 +160,7 @@ Partial Public Class frmInserisciStruttura
             initGrid_Associazioni()
             i = 1
 
-            ' While the tag is "A", gridAssociazioni_CurrentCellChanged ignores cell moves, so
+            ' While the tag is "A", gridAssociazioni_CurrentCellChanged ignores cell changes, so
             ' filling the grid does not trigger redistribution. It is cleared at the end of the
             ' fill.
             gridAssociazioni.Tag = "A"

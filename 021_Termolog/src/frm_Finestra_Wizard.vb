@@ -290,8 +290,8 @@ Public Class frm_Finestra_Wizard
     ''' cella corrente cambiata
     ''' </summary>
     Private Sub gridFinestre_CurrentCellChanged(sender As Object, e As EventArgs) Handles gridFinestre.CurrentCellChanged
-        ' Runs on every move of the current cell, so composite names follow the latest width and
-        ' height.
+        ' Runs on every change of the current cell's content, so composite names follow the latest
+        ' width and height.
         Me.RicalcoloNomi()
     End Sub
 

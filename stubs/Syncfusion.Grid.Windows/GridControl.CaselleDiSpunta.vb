@@ -1,6 +1,7 @@
 ' Stand-in for Syncfusion.Windows.Forms.Grid.GridControl (continued): check box cells (the cell's type, or its column's, is
 ' "CheckBox") show a box, ticked when the cell holds its checked value; a click raises CheckBoxClick, with the cell still
-' holding the value from before the click, and then (unless a handler cancels it) turns the value over.
+' holding the value from before the click, and then (unless a handler cancels it) turns the value over and raises
+' CurrentCellChanged.
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridControl
         Private Function CasellaDiSpunta(row As Integer, col As Integer) As Boolean
@@ -32,6 +33,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim o = OpzioniSpunta(row, col)
             Model(row, col).Text = If(Spuntata(row, col), o.UncheckedValue, o.CheckedValue)
             InvalidateCell(col - 1, row - 1)
+            ContenutoCambiato()
         End Sub
     End Class
 End Namespace
