@@ -57,7 +57,7 @@ Partial Public Class frmTermolog
         Wizard_AggiornaCheck()
     End Sub
 
-    Private Sub CtrHOME_Servizio_T1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False)
+    Private Sub CtrHOME_Servizio_T1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False) Handles CtrHOME_Servizio_T1.Aggiorna
         On Error Resume Next
 
 

@@ -14,6 +14,7 @@ Namespace DevComponents.DotNetBar
             Set(value As Boolean)
                 If value = _checked Then Return
                 _checked = value
+                SpegniGliAltri()
                 RaiseEvent CheckedChanged(Me, New CheckBoxChangeEventArgs(Me, eEventSource.Code))
             End Set
         End Property
@@ -34,10 +35,19 @@ Namespace DevComponents.DotNetBar
                 Dim nuovo = If(CheckBoxStyle = eCheckBoxStyle.RadioButton, True, Not _checked)
                 If nuovo <> _checked Then
                     _checked = nuovo
+                    SpegniGliAltri()
                     RaiseEvent CheckedChanged(Me, New CheckBoxChangeEventArgs(Me, eEventSource.Mouse))
                 End If
             End If
             RaiseClick()
+        End Sub
+
+        ''' <summary>A radio-style item checked unchecks the other radio-style items of the item that holds it.</summary>
+        Private Sub SpegniGliAltri()
+            If Not _checked OrElse CheckBoxStyle <> eCheckBoxStyle.RadioButton OrElse Parent Is Nothing Then Return
+            For Each altro In Parent.SubItems.OfType(Of CheckBoxItem)()
+                If altro IsNot Me AndAlso altro.CheckBoxStyle = eCheckBoxStyle.RadioButton Then altro.Checked = False
+            Next
         End Sub
 
         Public Property CheckBoxStyle As eCheckBoxStyle = eCheckBoxStyle.CheckBox

@@ -56,7 +56,7 @@ Public Class FinestraApeTests
                 .Indirizzo = "Via Roma" : .NCivico = "12" : .AnnoCostruzione = 1975
             End With
             Dim ua = ClGlobal.edificio.UnitàImmobiliari(0)
-            ua.Piano = "2" : ua.Dati_Aggiuntivi.Foglio = "7" : ua.Dati_Aggiuntivi.Particella = "301"
+            ua.Dati_Aggiuntivi.NPiano = "2" : ua.Dati_Aggiuntivi.Foglio = "7" : ua.Dati_Aggiuntivi.Particella = "301"
             Dim xml = Path.Combine(ClGlobal.folderTemp, "APE.xml")
             Call New Termolog.Elementi.Attestato(ua.GUID, Nothing, ClGlobal.folderTemp, frmTermolog.E_QUALE_STAMPA.SINTESI, False, "").EsportaCertificatoXML(xml, ClGlobal.prog, ua)
             Dim ape = XDocument.Load(xml).Root

@@ -29,7 +29,7 @@ Namespace Elementi
             Dim ape As New APEV12.ape2015
 
             ape.datiAttestato = New APEV12.typeDatiAttestato
-            ape.datiAttestato.codiceISTATRegione = CInt(Reg).ToString("00")
+            ape.datiAttestato.codiceISTATRegione = ArchivioGenerale.DAComune.GetCodiceRegioneFromID(Programma.Nome_db(), Reg)
             ape.datiAttestato.dataScadenza = Today.AddYears(10)
 
             ape.datiGenerali = New APEV12.typeDatiGenerali
@@ -40,7 +40,7 @@ Namespace Elementi
                 With .datiIdentificativi
                     .codiceISTAT = prg.istanzaComune.Istat.ToString("000000")
                     .indirizzo = (prg.Indirizzo & " " & prg.NCivico).Trim
-                    .piano = ua.Piano
+                    .piano = ua.Dati_Aggiuntivi.NPiano
                     .LatitudineGIS = CDec(Val(prg.CoordinateGISLat.Replace(",", ".")))
                     .LongitudineGIS = CDec(Val(prg.CoordinateGISLon.Replace(",", ".")))
                     .annoCostruzione = CUInt(prg.AnnoCostruzione)
