@@ -34,7 +34,9 @@ Namespace Elementi
         End Function
 
         ''' <summary>
-        ''' Saves the new element into the database nomeDB (through connection when given) and gives back its id.
+        ''' Saves the new element with its layers into the database nomeDB (through connection when given) and gives back
+        ''' its id. Each layer points at the material of nomeDB that has its GUID (the archive and the report database
+        ''' number their materials each in their own way).
         ''' </summary>
         Public Shared Sub IniettaElementoLocale(opaca As Opaca, nomeDB As String, ByRef id As Integer, Optional connection As SqlCeConnection = Nothing)
             Dim destroy As Boolean
@@ -42,7 +44,17 @@ Namespace Elementi
                 connection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
                 destroy = True
             End If
-            id = opaca.writeOnDB(connection)
+            Using cmd As SqlCeCommand = connection.CreateCommand
+                cmd.CommandText = "SELECT IdMateriale FROM Materiali WHERE [GUID]=@g"
+                For Each mat In opaca.Materiali
+                    cmd.Parameters.Clear()
+                    cmd.Parameters.AddWithValue("@g", mat.GUID)
+                    Dim idMateriale = cmd.ExecuteScalar
+                    If idMateriale IsNot Nothing AndAlso Not IsDBNull(idMateriale) Then mat.Id = CInt(idMateriale)
+                Next
+            End Using
+            opaca.writeOnDB(nomeDB, True, False, False, connection)
+            id = opaca.Id
             If destroy Then connection.Close()
         End Sub
 

@@ -78,7 +78,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
                             command.Parameters.Clear()
                         End If
                     End If
-                    Id = id
+                    Me.Id = id
 
                     ' --- Traccia sul Db:
                     If Not Me.Finestre_Associazioni Is Nothing Then
