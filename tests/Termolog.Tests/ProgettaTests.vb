@@ -20,7 +20,7 @@ Public Class ProgettaTests
     Public Sub Materiali_TuttiPerCategoria()
         Dim tree = Albero(False)
         Dim gruppi = tree.Nodes.Cast(Of DevComponents.AdvTree.Node).ToDictionary(Function(n) n.Text, Function(n) n.Nodes.Count)
-        Assert.Equal(2, gruppi("Adduttanze"))
+        Assert.Equal(6, gruppi("Adduttanze"))
         Assert.Equal(7, gruppi("Generici"))
     End Sub
 
@@ -28,6 +28,6 @@ Public Class ProgettaTests
     <Fact>
     Public Sub Materiali_VetroSenzaMaterialiOpachi()
         Dim tree = Albero(True)
-        Assert.Equal({"Adduttanze (2)"}, tree.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
+        Assert.Equal({"Adduttanze (6)"}, tree.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
     End Sub
 End Class

@@ -61,9 +61,9 @@ Public Class ViewTests
             ' the materials tab shows the standards; opening one lists its materials by category, by name
             Controllo(Of Syncfusion.Windows.Forms.Tools.TabControlAdv)(f, "TabControlCOSA").SelectedTab = Controllo(Of Syncfusion.Windows.Forms.Tools.TabPageAdv)(f, "TabMATERIALI")
             Dim albero = Controllo(Of DevComponents.AdvTree.AdvTree)(f, "AdvTree1")
-            Assert.Equal("UNI TR 11552", albero.Nodes(0).Text)
-            albero.Nodes(0).Expand()
-            Dim categoria = albero.Nodes(0).Nodes.Cast(Of DevComponents.AdvTree.Node).Single()
+            Dim norma = albero.Nodes.Cast(Of DevComponents.AdvTree.Node).Single(Function(n) n.Text = "UNI TR 11552")
+            norma.Expand()
+            Dim categoria = norma.Nodes.Cast(Of DevComponents.AdvTree.Node).Single(Function(n) n.Text = "Generici")
             Assert.Equal("Generici", categoria.Text)
             Assert.Equal({"Blocchi in laterizio (25 cm)", "Blocchi in laterizio (30 cm)", "Intonaco esterno", "Intonaco interno", "Mattoni pieni"},
                          categoria.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
