@@ -50,6 +50,7 @@ Partial Public Class ctrHOME_DatiGenerali
         ' modified.
         If pEsci OrElse StoCaricandoIDati Then Exit Sub
         Modificato = Valore
+        If Valore Then PanelRegistra.Visible = True
     End Sub
     Public Sub New_Load()
         On Error Resume Next
