@@ -5,7 +5,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Event ResizingRows As EventHandler(Of GridResizingRowsEventArgs)
         Public Event DrawCommentIndicator As EventHandler(Of DrawCommentIndicatorEventArgs)
 
+        ' A column resized on the grid (by the user, or a zoom) keeps its new width in the model.
         Protected Overrides Sub OnColumnWidthChanged(e As System.Windows.Forms.DataGridViewColumnEventArgs)
+            If e.Column.Width <> Math.Max(e.Column.MinimumWidth, Model.ColWidths(e.Column.Index + 1)) Then Model.ColWidths(e.Column.Index + 1) = e.Column.Width
             MyBase.OnColumnWidthChanged(e)
             RaiseEvent ResizingColumns(Me, New GridResizingColumnsEventArgs())
         End Sub

@@ -332,10 +332,11 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Property ShowRowHeaders As Boolean
             Get
-                Return RowHeadersVisible
+                Return Model.Properties.RowHeaders
             End Get
             Set(value As Boolean)
-                RowHeadersVisible = value
+                Model.Properties.RowHeaders = value
+                ShowModel()
             End Set
         End Property
 
@@ -383,15 +384,18 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Set
         End Property
 
-        ' Shows the model: columns (hidden ones not), rows with their heights, the controls cells hold over their rows.
+        ' Shows the model: row headers (unless turned off or hidden), columns (hidden ones not) with their widths, rows with their heights, the controls cells hold over their rows.
         Private Sub ShowModel()
             If updating > 0 Then Return
             ' the rows shown stay, with the current cell and the edit in it, as the real grid keeps them, unless the columns change
             If ColumnCount <> Model.ColCount Then MyBase.RowCount = 0
             ColumnCount = Model.ColCount
+            RowHeadersVisible = Model.Properties.RowHeaders AndAlso Not Model.HideCols(0)
             For c As Integer = 1 To Model.ColCount
+                MostraCombo(c)
                 Columns(c - 1).HeaderText = Model(0, c).Text
                 Columns(c - 1).Visible = Not Model.HideCols(c)
+                Columns(c - 1).Width = Math.Max(Columns(c - 1).MinimumWidth, Model.ColWidths(c))
             Next
             ' a grid without columns holds no rows yet (the rows come once the columns are set)
             MyBase.RowCount = If(ColumnCount > 0, Model.RowCount, 0)
@@ -414,13 +418,14 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Sub
 
         Protected Overrides Sub OnCellValueNeeded(e As System.Windows.Forms.DataGridViewCellValueEventArgs)
-            e.Value = Model(e.RowIndex + 1, e.ColumnIndex + 1).Text
+            e.Value = TestoCombo(e.ColumnIndex + 1, Model(e.RowIndex + 1, e.ColumnIndex + 1).Text)
             MyBase.OnCellValueNeeded(e)
         End Sub
 
         Protected Overrides Sub OnCellValuePushed(e As System.Windows.Forms.DataGridViewCellValueEventArgs)
-            Model.CommandStack.Registra(Model(e.RowIndex + 1, e.ColumnIndex + 1), e.RowIndex + 1, e.ColumnIndex + 1, If(e.Value Is Nothing, "", e.Value.ToString()))
-            Model(e.RowIndex + 1, e.ColumnIndex + 1).Text = If(e.Value Is Nothing, "", e.Value.ToString())
+            Dim testo = ValoreCombo(e.ColumnIndex + 1, If(e.Value Is Nothing, "", e.Value.ToString()))
+            Model.CommandStack.Registra(Model(e.RowIndex + 1, e.ColumnIndex + 1), e.RowIndex + 1, e.ColumnIndex + 1, testo)
+            Model(e.RowIndex + 1, e.ColumnIndex + 1).Text = testo
             MyBase.OnCellValuePushed(e)
         End Sub
 
@@ -474,7 +479,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             RaiseEvent CurrentCellEditingComplete(Me, EventArgs.Empty)
         End Sub
 
-        ' Keys typed in the cell's editor reach CurrentCellKeyPress; a combo editor closing its list raises CurrentCellCloseDropDown.
+        ' Keys typed in the cell's editor reach CurrentCellKeyPress; a combo editor opens its list, and closing it raises CurrentCellCloseDropDown.
         Protected Overrides Sub OnEditingControlShowing(e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
             MyBase.OnEditingControlShowing(e)
             RemoveHandler e.Control.KeyPress, AddressOf EditorKeyPress
@@ -483,6 +488,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             If combo IsNot Nothing Then
                 RemoveHandler combo.DropDownClosed, AddressOf EditorDropDownClosed
                 AddHandler combo.DropDownClosed, AddressOf EditorDropDownClosed
+                ApriElenco(combo)
             End If
         End Sub
 
@@ -560,7 +566,11 @@ Namespace Syncfusion.Windows.Forms.Grid
             parts = ChiediDisegno(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1, parts)
             Dim spunta = CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1)
             If spunta Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.ContentForeground
+            ' the cell's content is drawn within the cell (a combo cell's long text would run on past it)
+            Dim stato = e.Graphics.Save()
+            e.Graphics.IntersectClip(e.CellBounds)
             e.Paint(e.ClipBounds, parts)
+            e.Graphics.Restore(stato)
             If spunta Then DisegnaSpunta(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1)
             e.Handled = True
             RaiseEvent CellDrawn(Me, New GridDrawCellEventArgs(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1))

@@ -30,10 +30,10 @@ Namespace Controlli
         Public Sub AggiungiColonna(ByVal col As GridColumn)
             Colonne.Add(col)
             ColCount = Colonne.Count
-            col.Griglia = Me
             col.Indice = ColCount
-            col.Width = col.Width
-            col.Hidden = col.Hidden
+            ColWidths(ColCount) = col.Width
+            HideCols(ColCount) = col.Hidden
+            col.Griglia = Me
             With ColStyles(ColCount)
                 .HorizontalAlignment = col.HorizontalAlignment
                 Select Case col.CellType
