@@ -869,9 +869,8 @@ Namespace Solare
         ''' </summary>
         Public Sub Calcola_IRRADIANZA_PerBetaGamma(ByVal CALCOLO_conOstruzioni As Boolean, ByVal nM011 As Integer, ByVal AzimutRad As Double, ByVal BetaRad As Double, ByVal Riflettanza As Double, ByVal H_diffusa_MJ As Double, ByVal H_diretta_MJ As Double, ByRef Ostacoli As TERMOLOG.Archivi.Solare.clOstacoli)
             On Error Resume Next
-            ' Hrt is the daily total on the horizontal and Kappa its diffuse fraction. With both
-            ' inputs zero the division is 0/0 in Double and Kappa is NaN.
-            Dim Hrt_DaColoroRiga As Double = H_diffusa_MJ + H_diretta_MJ, Kappa As Double = H_diffusa_MJ / Hrt_DaColoroRiga
+            ' Hrt is the daily total on the horizontal and Kappa its diffuse fraction (0 in a month without irradiation).
+            Dim Hrt_DaColoroRiga As Double = H_diffusa_MJ + H_diretta_MJ, Kappa As Double = If(Hrt_DaColoroRiga = 0, 0, H_diffusa_MJ / Hrt_DaColoroRiga)
 
             Dim percorsoPercorrenza As New List(Of Point2D)
 
