@@ -46,7 +46,7 @@ Public Class FinestraTests
     ' through the window a heated zone (Zone tab's "new zone"), a room in it ("new room"), a precalculated wall of the
     ' report (the Structures tab's wall, saved by its window behind the demo check) and the wall put in the room from
     ' the envelope table (the insert-structure dialog's OK, then the row the table adds and its save).
-    Private Shared Function NuovoProgettoConParete(ByRef idParete As Integer, Optional u As Double = 0.5) As Termolog.frmTermolog
+    Friend Shared Function NuovoProgettoConParete(ByRef idParete As Integer, Optional u As Double = 0.5) As Termolog.frmTermolog
         Dim vuota = Programma.Nome_dbRelazioneVuota
         Directory.CreateDirectory(Path.GetDirectoryName(vuota))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
