@@ -353,6 +353,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             VirtualMode = True
             AllowUserToAddRows = False
             AddHandler Model.Changed, Sub() ShowModel()
+            AddHandler Model.TestoCambiato, Sub() If updating = 0 Then Invalidate()
         End Sub
 
         Public Shadows Property RowCount As Integer

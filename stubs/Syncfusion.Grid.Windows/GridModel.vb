@@ -6,6 +6,8 @@ Namespace Syncfusion.Windows.Forms.Grid
         Private _colCount As Integer
 
         Public Event Changed As EventHandler
+        ' A cell's text or value changed: its grid shows it again.
+        Friend Event TestoCambiato As EventHandler
 
         Public ReadOnly Property Properties As New GridModelProperties
         Public ReadOnly Property RowHeights As New GridRowColSizeCollection(20)
@@ -128,6 +130,10 @@ Namespace Syncfusion.Windows.Forms.Grid
             ColCount = Math.Max(0, _colCount + shift)
         End Sub
 
+        Friend Sub AvvisaTesto()
+            RaiseEvent TestoCambiato(Me, EventArgs.Empty)
+        End Sub
+
         Friend Sub SetCell(row As Integer, col As Integer, style As GridStyleInfo)
             _cells(Chiave(row, col)) = style
         End Sub
@@ -141,6 +147,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                     cell = New GridStyleInfo
                     _cells(key) = cell
                 End If
+                cell.Modello = Me
                 Return cell
             End Get
         End Property

@@ -6,6 +6,8 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Private _text As String = ""
         Private _valore As Object
+        ' The model whose cell this is (as its grid reads it), told when the text changes.
+        Friend Modello As GridModel
 
         ' The cell's text; setting it drops the value set through CellValue.
         Public Property Text As String
@@ -15,6 +17,7 @@ Namespace Syncfusion.Windows.Forms.Grid
             Set(value As String)
                 _text = value
                 _valore = Nothing
+                If Modello IsNot Nothing Then Modello.AvvisaTesto()
             End Set
         End Property
         Public Property CellType As String = "TextBox"
