@@ -251,6 +251,11 @@ Public Class ctrPratica
 
         Me.ResumeLayout()
 
+        ' A new case's tree: no section page of the former case stays shown (its key may name the other activity).
+        For Each Sezione As ctrCompilazioneBase In DictControlliSezione.Values
+            Sezione.Visible = False
+        Next
+
         ' The tree is loaded only after it is visible.
         Me.treeProtocollo.New_Load(False)
 

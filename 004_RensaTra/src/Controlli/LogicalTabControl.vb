@@ -43,6 +43,13 @@ Namespace Controlli
             Return New LogicalUserControl
         End Function
 
+        ' Reloading the tabs reloads the panels already made and not being edited (a new case shows its own data there).
+        Protected Overrides Sub ReLoad()
+            For Each p In Tab.Tabs.OfType(Of SuperTabPage)()
+                If p.Controllo IsNot Nothing AndAlso p.Controllo.Loaded AndAlso Not p.HaModifiche Then p.Controllo.New_Load()
+            Next
+        End Sub
+
         Protected Overridable Sub OnTabChanging(ByVal e As DevComponents.DotNetBar.SuperTabStripSelectedTabChangingEventArgs)
         End Sub
 
