@@ -95,6 +95,7 @@ Partial Class ctrImpianto_Wizard_H_New
         Me.chkARIA_H.Name = "chkARIA_H"
         Me.chkARIA_H.Size = New System.Drawing.Size(272, 68)
         Me.chkARIA_H.TabIndex = 0
+        Me.chkARIA_H.Text = "Aria canalizzata"
         Me.chkARIA_H.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.chkARIA_H.UseVisualStyleBackColor = True
         '
@@ -142,6 +143,7 @@ Partial Class ctrImpianto_Wizard_H_New
         Me.chkCAM_H.Name = "chkCAM_H"
         Me.chkCAM_H.Size = New System.Drawing.Size(67, 67)
         Me.chkCAM_H.TabIndex = 0
+        Me.chkCAM_H.Text = "Camini"
         Me.chkCAM_H.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.chkCAM_H.UseVisualStyleBackColor = True
         '
@@ -158,6 +160,7 @@ Partial Class ctrImpianto_Wizard_H_New
         Me.chkSPLIT_H.Name = "chkSPLIT_H"
         Me.chkSPLIT_H.Size = New System.Drawing.Size(67, 67)
         Me.chkSPLIT_H.TabIndex = 19
+        Me.chkSPLIT_H.Text = "Split"
         Me.chkSPLIT_H.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.chkSPLIT_H.UseVisualStyleBackColor = True
         '
@@ -267,6 +270,7 @@ Partial Class ctrImpianto_Wizard_H_New
         Me.chkRAD_H.Name = "chkRAD_H"
         Me.chkRAD_H.Size = New System.Drawing.Size(74, 67)
         Me.chkRAD_H.TabIndex = 0
+        Me.chkRAD_H.Text = "Radiatori"
         Me.chkRAD_H.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.chkRAD_H.UseVisualStyleBackColor = True
         '
@@ -284,6 +288,7 @@ Partial Class ctrImpianto_Wizard_H_New
         Me.chkPAN_H.Name = "chkPAN_H"
         Me.chkPAN_H.Size = New System.Drawing.Size(74, 67)
         Me.chkPAN_H.TabIndex = 0
+        Me.chkPAN_H.Text = "Pannelli radianti"
         Me.chkPAN_H.TextAlign = System.Drawing.ContentAlignment.TopCenter
         Me.chkPAN_H.UseVisualStyleBackColor = True
         '
@@ -301,6 +306,7 @@ Partial Class ctrImpianto_Wizard_H_New
         Me.chkFAN_H.Name = "chkFAN_H"
         Me.chkFAN_H.Size = New System.Drawing.Size(74, 67)
         Me.chkFAN_H.TabIndex = 0
+        Me.chkFAN_H.Text = "Fan coil"
         Me.chkFAN_H.TextAlign = System.Drawing.ContentAlignment.TopRight
         Me.chkFAN_H.UseVisualStyleBackColor = True
         '
