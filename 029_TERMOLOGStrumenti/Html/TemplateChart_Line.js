@@ -1,0 +1,9 @@
+Highcharts.chart('container', {
+    chart: { type: 'line' },
+    title: { text: '@VAR_TITOLO' },
+    subtitle: { text: '@VAR_SOTTOTITOLO' },
+    xAxis: { categories: [@VAR_CATEGORIE] },
+    yAxis: { min: @VAR_MINIMO, title: { text: '@VAR_UM' } },
+    plotOptions: { @VAR_PLOT_OPTIONS },
+    series: [@VAR_SERIE]
+});

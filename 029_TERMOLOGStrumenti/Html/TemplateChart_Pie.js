@@ -1,0 +1,8 @@
+Highcharts.chart('container', {
+    chart: { type: 'pie', width: @VAR_DIMENSIONE_X, height: @VAR_DIMENSIONE_Y },
+    exporting: { libURL: '@VAR_CARTELLA_DLL' },
+    title: { text: '@VAR_TITOLO' },
+    subtitle: { text: '@VAR_SOTTOTITOLO' },
+    tooltip: { valueSuffix: ' @VAR_UM' },
+    series: [{ data: [@VAR_SERIE] }]
+});

@@ -1,0 +1,9 @@
+Highcharts.chart('container', {
+    chart: { type: 'column', width: @VAR_DIMENSIONE_X, height: @VAR_DIMENSIONE_Y },
+    exporting: { libURL: '@VAR_CARTELLA_DLL' },
+    title: { text: '@VAR_TITOLO' },
+    subtitle: { text: '@VAR_SOTTOTITOLO' },
+    xAxis: { categories: ['Riscaldamento', 'Raffrescamento'] },
+    yAxis: { title: { text: 'kWh' } },
+    series: [@VAR_SERIE]
+});
