@@ -412,7 +412,7 @@ Namespace TXTextControl
             End Try
         End Function
 
-        ''' <summary>Writes the document: .docx for WordprocessingML, RTF for RichTextFormat and MSWord, HTML, or plain text; All picks by the file's extension.</summary>
+        ''' <summary>Writes the document: .docx for WordprocessingML, RTF for RichTextFormat and MSWord, HTML, plain text, or its text as PDF pages for AdobePDF; All picks by the file's extension.</summary>
         Public Shadows Sub Save(fileName As String, streamType As StreamType)
             If streamType = StreamType.All Then
                 Select Case System.IO.Path.GetExtension(fileName).ToLowerInvariant()
@@ -433,6 +433,8 @@ Namespace TXTextControl
                     System.IO.File.WriteAllText(fileName, DocxConverter.ToHtml(Me), System.Text.Encoding.UTF8)
                 Case StreamType.PlainText, StreamType.PlainAnsiText
                     System.IO.File.WriteAllText(fileName, Text.Replace(ChrW(&HFFFC), "").Replace(vbLf, vbCrLf))
+                Case StreamType.AdobePDF
+                    SalvaPdf(fileName)
                 Case Else
                     Throw New NotSupportedException("Saving as " & streamType.ToString() & " is not available.")
             End Select
