@@ -46,7 +46,7 @@ Public Class FinestraTests
     ' through the window a heated zone (Zone tab's "new zone"), a room in it ("new room"), a precalculated wall of the
     ' report (the Structures tab's wall, saved by its window behind the demo check) and the wall put in the room from
     ' the envelope table (the insert-structure dialog's OK, then the row the table adds and its save).
-    Friend Shared Function NuovoProgettoConParete(ByRef idParete As Integer, Optional u As Double = 0.5) As Termolog.frmTermolog
+    Friend Shared Function NuovoProgettoConParete(ByRef idParete As Integer, Optional u As Double = 0.5, Optional lorda As Double = 100, Optional area As Double = 20) As Termolog.frmTermolog
         Dim vuota = Programma.Nome_dbRelazioneVuota
         Directory.CreateDirectory(Path.GetDirectoryName(vuota))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), vuota, True)
@@ -62,12 +62,12 @@ Public Class FinestraTests
         Dim editor = Campo(Campo(Campo(f, "CtrHOME_Zone1"), "CtrLeZone1"), "CtrZONA1")
         Campo(editor, "txtDescrizione_Zona").Text = "Alloggio"
         Campo(editor, "cmbClassificazione").SelectedIndex = 0
-        Digita(editor, ("txtSupLorda_Zona", 100), ("txtHMediaLorda_Zona", 3), ("txtVLordo_Zona", 300), ("txtSupUtile_Zona", 80), ("txtHMediaNetta_Zona", 2.7), ("txtVNetto_Zona", 216))
+        Digita(editor, ("txtSupLorda_Zona", lorda), ("txtHMediaLorda_Zona", 3), ("txtVLordo_Zona", 3 * lorda), ("txtSupUtile_Zona", 0.8 * lorda), ("txtHMediaNetta_Zona", 2.7), ("txtVNetto_Zona", 2.16 * lorda))
         Registra(f)
 
         Esegui(f, "btnLocale_Nuovo_Click", Nothing, EventArgs.Empty)
         Campo(editor, "txtDescrizione_Locale").Text = "Soggiorno"
-        Digita(editor, ("txtSupUtile_Locale", 80), ("txtHMediaNetta_Locale", 2.7), ("txtVNetto_Locale", 216))
+        Digita(editor, ("txtSupUtile_Locale", 0.8 * lorda), ("txtHMediaNetta_Locale", 2.7), ("txtVNetto_Locale", 2.16 * lorda))
         Registra(f)
 
         Dim finestra = GetType(Termolog.frmTermolog).Assembly.GetType("Termolog.frm_Precalcolate")
@@ -86,7 +86,7 @@ Public Class FinestraTests
             d.FormMain = f
             d.LoIG = Campo(tabella, "Ig1")
             d.Show()
-            Digita(d, ("txtAreaSingola", 20))
+            Digita(d, ("txtAreaSingola", area))
             d.ValidateChildren()
             Campo(d, "OK_Button").PerformClick()
             Assert.Equal(DialogResult.OK, d.DialogResult)

@@ -25,18 +25,23 @@ Public Class Issue47aTests
     ' Relazione > Comune, the editor filled (Italy, Marche, AN, zone D, degree-days) with the monthly temperatures alone
     ' (the archive ships no station to derive irradiation from), saved; then chosen in the general data and saved there.
     ' The fuel, the plant from the heating wizard, and the calculation as CALCOLA runs it behind its licence check.
-    Private Shared Function Calcolato(u As Double) As Termolog.frmTermolog
+    Friend Shared Function Calcolato(u As Double, Optional acs As Boolean = True, Optional svAuto As Boolean = True, Optional comune As String = "Jesi",
+                                     Optional regione As TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE = TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Marche, Optional provincia As String = "AN") As Termolog.frmTermolog
         Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
         Directory.CreateDirectory(Path.GetDirectoryName(db))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
-        Dim f = FinestraTests.NuovoProgettoConParete(0, u)
-        Using c As New ArchiviUI.Comune.frm_Comune("Jesi")
+        ' the shipped national U limits set, as the home window's start copies it into the user's limits folder
+        For Each l In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Limiti"))
+            File.Copy(l, Path.Combine(Programma.Folder_LimitiXML(), Path.GetFileName(l)), True)
+        Next
+        Dim f = FinestraTests.NuovoProgettoConParete(0, u, 44, 32)
+        Using c As New ArchiviUI.Comune.frm_Comune(comune)
             Esegui(c, "frm_Comune_Load", Nothing, EventArgs.Empty)
-            Campo(c, "txtComune").Text = "Jesi"
+            Campo(c, "txtComune").Text = comune
             Campo(c, "chkItalia").Checked = True
-            Campo(c, "cmbRegione").SelectedValue = CInt(TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Marche)
+            Campo(c, "cmbRegione").SelectedValue = CInt(regione)
             Dim province = CType(Campo(c, "cmbProvincia"), ComboBox)
-            province.SelectedIndex = province.FindStringExact("AN")
+            province.SelectedIndex = province.FindStringExact(provincia)
             Campo(c, "cmbZonaGeo").SelectedIndex = 2
             Campo(c, "cmbZonaVento").SelectedIndex = 1
             Campo(c, "cmbDirezioneVento").SelectedIndex = 0
@@ -50,11 +55,15 @@ Public Class Issue47aTests
             Esegui(c, "cmdRegistra_Click", Nothing, EventArgs.Empty)
         End Using
         Dim dg = Campo(f, "ctrHOME_datiGenerali1")
-        Dim sv = Campo(dg, "chkS_Automatico")
-        sv.Checked = False : sv.Checked = True
-        Campo(dg, "txtComune").Text = "Jesi"
+        If svAuto Then
+            Dim sv = Campo(dg, "chkS_Automatico")
+            sv.Checked = False : sv.Checked = True
+        End If
+        Campo(dg, "txtComune").Text = comune
         Esegui(dg, "Mostra_Comune")
         Campo(dg, "cmbIntervento").ComboBox.SelectedIndex = 0
+        ' the national decree, whose first limits set (the shipped one) the general data then take
+        Campo(dg, "cmbDecreto").Text = clDati.DECRETO_Da_Enum_a_String(clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, True)
         Assert.True(CBool(dg.Registra(False)))
         Using comb As New frm_Combustibili(0, ClGlobal.prog)
             Campo(comb, "txtNome").Text = "Metano"
@@ -68,12 +77,14 @@ Public Class Issue47aTests
             impianto.Show()
             Campo(impianto, "chkRisc").Checked = True
             Campo(impianto, "chkIdro").Checked = True
-            Campo(impianto, "chkACS").Checked = True
+            Campo(impianto, "chkACS").Checked = acs
             Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
             Campo(Campo(impianto, "ctrH"), "chkRAD_H").Checked = True
             Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
-            Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
-            Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            If acs Then
+                Campo(Campo(impianto, "ctrW"), "cmbTipoGenerazione").SelectedIndex = 1
+                Esegui(impianto, "btnAvanti_Click", Nothing, EventArgs.Empty)
+            End If
         End Using
         Dim predefinito = ClGlobal.edificio.SistemiImpiantistici_H(0), ct = ""
         predefinito.Utilizzato_Da_Qualche_CT(ClGlobal.edificio, ct)
