@@ -194,6 +194,8 @@ Namespace TERMOLOG.IG
             End If
             entità3d = New List(Of Entity)
             pEdificio = New Edificio.Edificio(False)
+            ' Only a tax-bonus project's general data show surfaces to enter by hand: any other takes S/V from the envelope.
+            pEdificio.SVAuto_2013 = Not ClGlobal.prog.SoloBonusFiscali
             pImpianto = New clImpianto2
 
             ClGlobal.edificio = pEdificio
