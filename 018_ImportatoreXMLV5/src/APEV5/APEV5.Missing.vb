@@ -5,10 +5,15 @@ Namespace APEV5
     Partial Public Class documentoApe2015
         Public Property datiAttestato As typeDatiAttestato
         Public Property datiGenerali As typeDatiGenerali
+        Public Property prestazioneGlobale As typePrestazioneGlobale
+        Public Property prestazioneImpianti As typePrestazioneImpianti
+        Public Property raccomandazioni As typeRaccomandazioni
         Public Property datiFabbricato As typeDatiFabbricato
         Public Property datiImpianti As typeDatiImpianti
         Public Property soggettoCertificatore As typeSoggettoCertificatore
         Public Property datiExtra As typeDatiExtra
+        <XmlElement(DataType:="date")>
+        Public Property dataEmissione As Date
     End Class
 
     Partial Public Class documentoDatiCalcoloAltriAmbientiConfinanti
@@ -149,6 +154,7 @@ Namespace APEV5
     End Class
 
     Partial Public Class typePrestazioneGlobalePrestazioneEnergeticaGlobale
+        Public Property classificazione As typeClasseEnergetica
     End Class
 
     Partial Public Class typePrestazioneGlobaleRiferimenti
