@@ -45,6 +45,8 @@ Public Class frmSsuV
         GridSsuV.Rows.Clear()
         Dim ed As Edificio.Edificio = ClGlobal.edificio
         If ed Is Nothing Then Exit Sub
+        ' an automatic S/V is taken from the envelope before it is shown, as the building summary takes it
+        clDati.Aggiorna_SuperficieDisperdente_VolumeLordo_SVAuto_2013_TutteLeUI(ed, ClGlobal.folderTemp, ClGlobal.prog, Nothing)
         GridSsuV.Rows.Add(ed.Descrizione, Format(ed.Superficie_2013, "#,##0.00"), Format(ed.VolumeLordo_H_2013, "#,##0.00"), Format(Valore(ed.SsuV_2013), "#,##0.00"))
         If ed.UnitàImmobiliari IsNot Nothing Then
             For Each ui In ed.UnitàImmobiliari
