@@ -273,7 +273,7 @@ Partial Public Class frmTermolog
 
 #Region "INVOLUCRO"
 
-    Private Sub CtrDispersioni1_SfondoImportato()
+    Private Sub CtrDispersioni1_SfondoImportato() Handles CtrDispersioni1.SfondoImportato
         On Error Resume Next
 
         ' Once a background has been imported, the IFC 3D button is hidden.
@@ -281,7 +281,7 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub CtrDispersioni1_CambiatoCalcoloAggetti(sender As Object, ByVal e As EventArgs)
+    Private Sub CtrDispersioni1_CambiatoCalcoloAggetti(sender As Object, ByVal e As EventArgs) Handles CtrDispersioni1.CambiatoCalcoloAggetti
         On Error Resume Next
 
         ' Reading sender.checked is late-bound. If the sender has no such property, Resume Next
@@ -303,7 +303,7 @@ Partial Public Class frmTermolog
     ''' This list and the one in CtrDispersioni1_AttivaModifica must name the same buttons, or a
     ''' button stays stuck in one state.
     ''' </summary>
-    Private Sub CtrDispersioni1_DisattivaModifica()
+    Private Sub CtrDispersioni1_DisattivaModifica() Handles CtrDispersioni1.DisattivaModifica
         On Error Resume Next
 
         btnInvolucroTabella_Detrai.Enabled = False
@@ -326,7 +326,7 @@ Partial Public Class frmTermolog
     ''' All table and overhang buttons are enabled at once, whatever the selection. The per-button
     ''' Changed events below then narrow them one by one.
     ''' </summary>
-    Private Sub CtrDispersioni1_AttivaModifica()
+    Private Sub CtrDispersioni1_AttivaModifica() Handles CtrDispersioni1.AttivaModifica
         On Error Resume Next
 
         btnInvolucroTabella_Detrai.Enabled = True
@@ -349,11 +349,11 @@ Partial Public Class frmTermolog
     ''' Each Changed event maps to exactly one toolbar button. Riorienta and the overhang buttons
     ''' have no such event, so only AttivaModifica and DisattivaModifica set them.
     ''' </summary>
-    Private Sub CtrDispersioni1_Toolbar_DuplicaChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_DuplicaChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_DuplicaChanged
         btnInvolucroTabella_Duplica.Enabled = Enabled
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_DetraiChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_DetraiChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_DetraiChanged
         btnInvolucroTabella_Detrai.Enabled = Enabled
     End Sub
 
@@ -361,7 +361,7 @@ Partial Public Class frmTermolog
     ''' The structures tree is emptied so its old nodes are not shown after the structures change.
     ''' The background sub-buttons are refreshed even when the structures panel does not exist.
     ''' </summary>
-    Private Sub CtrDispersioni1_AggiornareStrutture()
+    Private Sub CtrDispersioni1_AggiornareStrutture() Handles CtrDispersioni1.AggiornareStrutture
 
         If CtrHOME_DatiGenerali_Strutture1 IsNot Nothing Then
             CtrHOME_DatiGenerali_Strutture1.CtrSELEZIONE_Strutture1.AdvTree1.Nodes.Clear()
@@ -370,27 +370,27 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_EliminaChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_EliminaChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_EliminaChanged
         btnInvolucroTabella_Elimina.Enabled = Enabled
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_GiuChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_GiuChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_GiuChanged
         btnInvolucroTabella_Giu.Enabled = Enabled
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_ModificaChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_ModificaChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_ModificaChanged
         btnInvolucroTabella_Modifica.Enabled = Enabled
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_NonDetraiChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_NonDetraiChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_NonDetraiChanged
         btnInvolucroTabella_NonDetrai.Enabled = Enabled
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_SostituisciChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_SostituisciChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_SostituisciChanged
         btnInvolucroTabella_Sostituisci.Enabled = Enabled
     End Sub
 
-    Private Sub CtrDispersioni1_Toolbar_SuChanged(ByVal Enabled As Boolean)
+    Private Sub CtrDispersioni1_Toolbar_SuChanged(ByVal Enabled As Boolean) Handles CtrDispersioni1.Toolbar_SuChanged
         btnInvolucroTabella_Su.Enabled = Enabled
     End Sub
 

@@ -598,7 +598,7 @@ Partial Public Class frmTermolog
 
 #End Region
 
-    Private Sub ctrDetrazioni_CalcolaDispersioni(sender As Object, e As EventArgs)
+    Private Sub ctrDetrazioni_CalcolaDispersioni(sender As Object, e As EventArgs) Handles ctrDetrazioni.CalcolaDispersioni
         On Error Resume Next
         ' Dispersions and municipality data are refreshed only while autosave is checked.
         ' Otherwise the current data is used as is.
@@ -609,14 +609,14 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub ctrDetrazioni_CambiateOpzioniProgetto(sender As Object, e As EventArgs)
+    Private Sub ctrDetrazioni_CambiateOpzioniProgetto(sender As Object, e As EventArgs) Handles ctrDetrazioni.CambiateOpzioniProgetto
         'Sostanzialmente qui abbiamo cambiato il progetto permettendo, tra le altre cose, anche di cambiare la coppia decreto; hp progetto in DB; poi calcolo le verifiche e cambio gli output; mi copio UI in DB, poi come fossimo in lettura, resetto l'ui lavorando e mostrando su progettoCorrente
         On Error Resume Next
         Relazione_aggiornaTuttoCon_ProgettoCorrente(False)
 
     End Sub
 
-    Private Sub ctrDetrazioni_SelezionatoTab(tab As BonusFiscali.ctrDetrazioni.E_TAB_DETRAZIONI)
+    Private Sub ctrDetrazioni_SelezionatoTab(tab As BonusFiscali.ctrDetrazioni.E_TAB_DETRAZIONI) Handles ctrDetrazioni.SelezionatoTab
         On Error Resume Next
         ' Export starts disabled, so the Bonus, Massimali and any unlisted tabs leave it off.
         ' Verifiche and Verifiche90 open the export menu, and Calcolo exports in one click.

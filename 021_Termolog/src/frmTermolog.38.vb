@@ -365,25 +365,25 @@ Partial Public Class frmTermolog
 
 #Region "CtrHOME_ImpiantoH"
 
-    Private Sub CtrHOME_ImpiantoH_EliminaSI(sender As Object, e As EventArgs)
+    Private Sub CtrHOME_ImpiantoH_EliminaSI(sender As Object, e As EventArgs) Handles CtrHOME_ImpiantoH.EliminaSI
         btnSI_Elimina_SI.RaiseClick()
 
 
     End Sub
 
-    Private Sub CtrHOME_ImpiantoH_NuovoSI(sender As Object, e As EventArgs)
+    Private Sub CtrHOME_ImpiantoH_NuovoSI(sender As Object, e As EventArgs) Handles CtrHOME_ImpiantoH.NuovoSI
         btnSI_Nuovo_SI.RaiseClick()
 
     End Sub
-    Private Sub CtrHOME_ImpiantoH_NuovoSITutto(sender As Object, e As EventArgs)
+    Private Sub CtrHOME_ImpiantoH_NuovoSITutto(sender As Object, e As EventArgs) Handles CtrHOME_ImpiantoH.NuovoSITutto
         btnSI_Nuovo_SICompleto.RaiseClick()
 
     End Sub
-    Private Sub CtrHOME_ImpiantoH_OpzioniCalcoloSI(sender As Object, e As EventArgs)
+    Private Sub CtrHOME_ImpiantoH_OpzioniCalcoloSI(sender As Object, e As EventArgs) Handles CtrHOME_ImpiantoH.OpzioniCalcoloSI
         btnSI_Opzioni.RaiseClick()
 
     End Sub
-    Private Sub CtrHOME_ImpiantoH_ModificaSI(sender As Object, e As EventArgs)
+    Private Sub CtrHOME_ImpiantoH_ModificaSI(sender As Object, e As EventArgs) Handles CtrHOME_ImpiantoH.ModificaSI
         btnSI_Modifica.RaiseClick()
     End Sub
     Private Sub CtrHOME_ImpiantoH_ModificsaSI(sender As Object, e As EventArgs)
@@ -409,7 +409,7 @@ Partial Public Class frmTermolog
         CtrHOME_ImpiantoH.CtrLeZone_Servizio_H.Carica_Griglia(True)
         Wizard_AggiornaCheck()
     End Sub
-    Private Sub CtrHOME_ImpiantoC1_Aggiorna()
+    Private Sub CtrHOME_ImpiantoC1_Aggiorna() Handles CtrHOME_ImpiantoC1.Aggiorna
         On Error Resume Next
         clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_ImpiantoC1.CtrLeZone1.Carica_Griglia(True)
@@ -437,7 +437,7 @@ Partial Public Class frmTermolog
         Wizard_AggiornaCheck()
 
     End Sub
-    Private Sub CtrHOME_Centrali1_NuovaCentrale(GUID As String)
+    Private Sub CtrHOME_Centrali1_NuovaCentrale(GUID As String) Handles CtrHOME_Centrali1.NuovaCentrale
         On Error Resume Next
         clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
         CtrHOME_Centrali1.CtrLeZone1.Carica_Griglia(True)
@@ -464,14 +464,14 @@ Partial Public Class frmTermolog
         Wizard_AggiornaCheck()
 
     End Sub
-    Private Sub CtrHOME_Zone1_Annulla()
+    Private Sub CtrHOME_Zone1_Annulla() Handles CtrHOME_Zone1.Annulla
         clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
         CtrHOME_Zone1.CtrLeZone1.Carica_Griglia(True)
         Wizard_AggiornaCheck()
 
     End Sub
 
-    Private Sub CtrHOME_Zone1_Selezionata_UI(GUID_UI As String)
+    Private Sub CtrHOME_Zone1_Selezionata_UI(GUID_UI As String) Handles CtrHOME_Zone1.Selezionata_UI
         On Error Resume Next
 
         Abilita_Bottoni_ModificaDuplicaElimina_Zone(E_SOGGETTO_ZONE.UI, GUID_UI)
@@ -481,38 +481,38 @@ Partial Public Class frmTermolog
         btnUI_Elimina.Enabled = pEdificio.UnitàImmobiliari.Count > 1
 
     End Sub
-    Private Sub CtrHOME_Zone1_Selezionata_edificio(GUID_Edificio As String)
+    Private Sub CtrHOME_Zone1_Selezionata_edificio(GUID_Edificio As String) Handles CtrHOME_Zone1.Selezionata_Edificio
         On Error Resume Next
         Abilita_Bottoni_ModificaDuplicaElimina_Zone(E_SOGGETTO_ZONE.EDIFICIO, GUID_Edificio)
 
     End Sub
 
-    Private Sub CtrHOME_Zone1_VaiAIG()
+    Private Sub CtrHOME_Zone1_VaiAIG() Handles CtrHOME_Zone1.vaiAIG
         GotoIG()
 
     End Sub
-    Private Sub CtrHOME_Zone1_Selezionata_CollezioneZR(GUID_UI As String)
+    Private Sub CtrHOME_Zone1_Selezionata_CollezioneZR(GUID_UI As String) Handles CtrHOME_Zone1.Selezionata_CollezioneZR
         On Error Resume Next
 
         Abilita_Bottoni_ModificaDuplicaElimina_Zone(E_SOGGETTO_ZONE.NIENTE, GUID_UI)
 
 
     End Sub
-    Private Sub CtrHOME_Zone1_Selezionata_CollezioneZNR(GUID_UI As String)
+    Private Sub CtrHOME_Zone1_Selezionata_CollezioneZNR(GUID_UI As String) Handles CtrHOME_Zone1.Selezionata_CollezioneZNR
         On Error Resume Next
 
         Abilita_Bottoni_ModificaDuplicaElimina_Zone(E_SOGGETTO_ZONE.NIENTE, GUID_UI)
 
     End Sub
 
-    Private Sub CtrHOME_Zone1_Selezionata_Zona(idDB As Integer)
+    Private Sub CtrHOME_Zone1_Selezionata_Zona(idDB As Integer) Handles CtrHOME_Zone1.Selezionata_Zona
         On Error Resume Next
 
         Abilita_Bottoni_ModificaDuplicaElimina_Zone(E_SOGGETTO_ZONE.ZR, idDB)
 
 
     End Sub
-    Private Sub CtrHOME_Zone1_Selezionato_Locale(idDB As Integer)
+    Private Sub CtrHOME_Zone1_Selezionato_Locale(idDB As Integer) Handles CtrHOME_Zone1.Selezionato_Locale
 
         On Error Resume Next
 
@@ -520,7 +520,7 @@ Partial Public Class frmTermolog
 
 
     End Sub
-    Private Sub CtrHOME_Zone1_Selezionata_ZonaNON(idDB As Integer)
+    Private Sub CtrHOME_Zone1_Selezionata_ZonaNON(idDB As Integer) Handles CtrHOME_Zone1.Selezionata_ZonaNON
         On Error Resume Next
         Abilita_Bottoni_ModificaDuplicaElimina_Zone(E_SOGGETTO_ZONE.ZNR, idDB)
 

@@ -38,7 +38,7 @@ Partial Class frmTermolog
     ''' index grid, Certificazione only Grid90. On Error Resume Next skips any failing step, so the
     ''' cursor is still set back at the end.
     ''' </summary>
-    Private Sub CtrHOME_Risultati1_RicaricaRisultati(ByVal GUIDUI As String, ByVal daNrCert As Integer, ByVal cosa As ctrRisultati_Legge90.E_RISULTATO)
+    Private Sub CtrHOME_Risultati1_RicaricaRisultati(ByVal GUIDUI As String, ByVal daNrCert As Integer, ByVal cosa As ctrRisultati_Legge90.E_RISULTATO) Handles CtrHOME_Risultati1.RicaricaRisultati
         On Error Resume Next
         Cursor = Cursors.WaitCursor
         If progettoCorrente.IsCalcolatoMotoreCENED2 Then
@@ -86,7 +86,7 @@ Partial Class frmTermolog
     ''' Same rules as the results reload, but only the index grid inside ctrDetrazioni is filled. A
     ''' cosa of Certificazione does nothing on the non-CENED2 path.
     ''' </summary>
-    Private Sub ctrDetrazioni_RicaricaRisultati(ByVal GUIDUI As String, ByVal daNrCert As Integer, ByVal cosa As ctrRisultati_Legge90.E_RISULTATO)
+    Private Sub ctrDetrazioni_RicaricaRisultati(ByVal GUIDUI As String, ByVal daNrCert As Integer, ByVal cosa As ctrRisultati_Legge90.E_RISULTATO) Handles ctrDetrazioni.RicaricaRisultati
         On Error Resume Next
 
         Cursor = Cursors.WaitCursor
@@ -718,7 +718,7 @@ Partial Class frmTermolog
         IO_EsportaInterventoPerProgetto(Not progettoCorrente.isDinamico, True)
     End Sub
 
-    Private Sub btnclimaC_Comprimi_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub btnclimaC_Comprimi_CheckedChanged(sender As Object, e As EventArgs) Handles btnClimaC_Comprimi.CheckedChanged
         On Error Resume Next
 
         ' Checked means the cooling systems are collapsed, so the button offers "Mostra" with the

@@ -165,7 +165,7 @@ Partial Public Class frmTermolog
         End Select
     End Sub
 
-    Private Sub btnClimaH_Comprimi_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnClimaH_Comprimi_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClimaH_Comprimi.CheckedChanged
         On Error Resume Next
         ' Checked means the list is collapsed. The button then offers "Mostra" with the expand
         ' icon.
@@ -194,7 +194,7 @@ Partial Public Class frmTermolog
         End Select
     End Sub
 
-    Private Sub btnclimaW_Comprimi_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnclimaW_Comprimi_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClimaW_Comprimi.CheckedChanged
         On Error Resume Next
         If btnClimaW_Comprimi.Checked Then
             btnClimaW_Comprimi.Image = My.Resources.espandi_16

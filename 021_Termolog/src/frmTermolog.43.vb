@@ -487,7 +487,7 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub CtrHOME_Zone1_DuplicaSelezione(ByVal cosa As ctrLeZone.E_COSA_HO_SELEZIONATO)
+    Private Sub CtrHOME_Zone1_DuplicaSelezione(ByVal cosa As ctrLeZone.E_COSA_HO_SELEZIONATO) Handles CtrHOME_Zone1.DuplicaSelezione
         Select Case cosa
             Case ctrLeZone.E_COSA_HO_SELEZIONATO.EDIFICIO
                 If ApeSmart Then
@@ -525,7 +525,7 @@ Partial Public Class frmTermolog
         End Select
     End Sub
 
-    Private Sub CtrHOME_Zone1_EliminaSelezione(ByVal cosa As ctrLeZone.E_COSA_HO_SELEZIONATO)
+    Private Sub CtrHOME_Zone1_EliminaSelezione(ByVal cosa As ctrLeZone.E_COSA_HO_SELEZIONATO) Handles CtrHOME_Zone1.EliminaSelezione
 
         Select Case cosa
             Case ctrLeZone.E_COSA_HO_SELEZIONATO.EDIFICIO
@@ -542,29 +542,29 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub CtrHOME_Zone1_Nuovo_UI()
+    Private Sub CtrHOME_Zone1_Nuovo_UI() Handles CtrHOME_Zone1.Nuovo_UI
         btnUI_Nuova.RaiseClick(eEventSource.Code)
     End Sub
 
 
-    Private Sub CtrHOME_Zone1_Nuovo_Zona()
+    Private Sub CtrHOME_Zone1_Nuovo_Zona() Handles CtrHOME_Zone1.Nuovo_Zona
         btnZone_Nuova.RaiseClick(eEventSource.Code)
     End Sub
 
-    Private Sub CtrHOME_Zone1_Nuovo_Locale()
+    Private Sub CtrHOME_Zone1_Nuovo_Locale() Handles CtrHOME_Zone1.Nuovo_Locale
         btnLocale_Nuovo.RaiseClick(eEventSource.Code)
     End Sub
 
-    Private Sub CtrHOME_Zone1_Nuovo_ZonaNON()
+    Private Sub CtrHOME_Zone1_Nuovo_ZonaNON() Handles CtrHOME_Zone1.Nuovo_ZonaNON
         btnZonaConf_Nuova_Cantina.RaiseClick(eEventSource.Code)
     End Sub
 
-    Private Sub CtrHOME_Zone1_Nuovo_Edificio()
+    Private Sub CtrHOME_Zone1_Nuovo_Edificio() Handles CtrHOME_Zone1.Nuovo_Edificio
         btnEdificio_Nuovo.RaiseClick(eEventSource.Code)
     End Sub
 
 
-    Private Sub CtrHOME_Centrali1_Selezionato_ACCUMULO(ByVal GUID_Accumulo As String)
+    Private Sub CtrHOME_Centrali1_Selezionato_ACCUMULO(ByVal GUID_Accumulo As String) Handles CtrHOME_Centrali1.Selezionato_ACCUMULO
         On Error Resume Next
         '---3) accumulo
         btnImpianto_DuplicaGeneratoreH.Enabled = False

@@ -19,7 +19,7 @@ Partial Public Class frmTermolog
     ''' The four selection handlers each enable exactly one button group and disable all the others,
     ''' so at most one group is active. A new group must be added to every handler.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Selezionata_Centrale(ByVal GUID_Centrale As String)
+    Private Sub CtrHOME_Centrali1_Selezionata_Centrale(ByVal GUID_Centrale As String) Handles CtrHOME_Centrali1.Selezionata_Centrale
         On Error Resume Next
         btnImpianto_DuplicaGeneratoreH.Enabled = False
         btnImpianto_CopiaGeneratoreH.Enabled = False
@@ -45,7 +45,7 @@ Partial Public Class frmTermolog
     ''' <summary>
     ''' Only the air-handling-unit duplicate and delete buttons stay enabled.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Selezionata_UTA(ByVal GUID_UTA As String)
+    Private Sub CtrHOME_Centrali1_Selezionata_UTA(ByVal GUID_UTA As String) Handles CtrHOME_Centrali1.Selezionata_UTA
         On Error Resume Next
 
         btnImpianto_DuplicaGeneratoreH.Enabled = False
@@ -73,7 +73,7 @@ Partial Public Class frmTermolog
     ''' Only the heating-generator buttons are enabled. The plant, storage, air-handling-unit and
     ''' panel groups are all disabled.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Selezionato_Generatore(ByVal id As Integer, ByVal singolo As Boolean)
+    Private Sub CtrHOME_Centrali1_Selezionato_Generatore(ByVal id As Integer, ByVal singolo As Boolean) Handles CtrHOME_Centrali1.Selezionato_Generatore
         On Error Resume Next
 
 
@@ -534,7 +534,7 @@ Partial Public Class frmTermolog
     ''' The mini wind turbine shares the panel duplicate and delete buttons; every other group is
     ''' disabled.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Selezionato_MiniEolico(ByVal id As String)
+    Private Sub CtrHOME_Centrali1_Selezionato_MiniEolico(ByVal id As String) Handles CtrHOME_Centrali1.Selezionato_MiniEolico
         On Error Resume Next
 
         btnImpianto_DuplicaGeneratoreH.Enabled = False

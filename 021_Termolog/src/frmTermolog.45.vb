@@ -30,7 +30,7 @@ Partial Public Class frmTermolog
     ''' The generator, plant, storage and AHU commands are disabled because they act on other kinds
     ''' of selection.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Selezionato_PannelloFoto(ByVal id As String)
+    Private Sub CtrHOME_Centrali1_Selezionato_PannelloFoto(ByVal id As String) Handles CtrHOME_Centrali1.Selezionato_PannelloFoto
         On Error Resume Next
 
         btnImpianto_DuplicaGeneratoreH.Enabled = False
@@ -56,7 +56,7 @@ Partial Public Class frmTermolog
     ''' Same enabling rule as for photovoltaic panels: a thermal panel selection enables only the
     ''' panel commands.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Selezionato_PannelloTermico(ByVal id As String)
+    Private Sub CtrHOME_Centrali1_Selezionato_PannelloTermico(ByVal id As String) Handles CtrHOME_Centrali1.Selezionato_PannelloTermico
         On Error Resume Next
         btnImpianto_DuplicaGeneratoreH.Enabled = False
         btnImpianto_CopiaGeneratoreH.Enabled = False

@@ -212,7 +212,7 @@ Partial Public Class frmTermolog
 
 #Region "CAD 3D / 2D Modellazione"
 
-    Private Sub CtrDispersioni1_Torna2D()
+    Private Sub CtrDispersioni1_Torna2D() Handles CtrDispersioni1.Torna2D
         Me.btnInvolucro_3D2D.Checked = False
     End Sub
 

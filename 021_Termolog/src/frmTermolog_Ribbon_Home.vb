@@ -47,7 +47,7 @@ Partial Public Class frmTermolog
     End Sub
 
 
-    Private Sub CtrHOME_ACS1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False)
+    Private Sub CtrHOME_ACS1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False) Handles CtrHOME_ACS1.Aggiorna
         On Error Resume Next
 
 
@@ -70,7 +70,7 @@ Partial Public Class frmTermolog
         Wizard_AggiornaCheck()
     End Sub
 
-    Private Sub CtrHOME_Impianto1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False)
+    Private Sub CtrHOME_Impianto1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False) Handles CtrHOME_ImpiantoH.Aggiorna
         On Error Resume Next
 
         clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente, True)
@@ -117,7 +117,7 @@ Partial Public Class frmTermolog
     ''' Data is refreshed before the grid is reloaded, so the grid and the newly created selection
     ''' use current values.
     ''' </summary>
-    Private Sub CtrHOME_Centrali1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False)
+    Private Sub CtrHOME_Centrali1_Aggiorna(Optional ByVal mantieniSelezione As Boolean = False) Handles CtrHOME_Centrali1.Aggiorna
         On Error Resume Next
 
 
@@ -131,7 +131,7 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub CtrHOME_Centrali1_ProgettaFotovoltaico(ByVal GUID As String)
+    Private Sub CtrHOME_Centrali1_ProgettaFotovoltaico(ByVal GUID As String) Handles CtrHOME_Centrali1.ProgettaFotovoltaico
         On Error Resume Next
 
         Pannelli_ProgettaFotovoltaico_2013(GUID)
@@ -139,7 +139,7 @@ Partial Public Class frmTermolog
         CtrHOME_Centrali1.CtrLeZone1.Carica_Griglia(True)
     End Sub
 
-    Private Sub CtrHOME_Centrali1_ProgettaSolare(ByVal GUID As String)
+    Private Sub CtrHOME_Centrali1_ProgettaSolare(ByVal GUID As String) Handles CtrHOME_Centrali1.ProgettaSolare
         On Error Resume Next
 
         Pannelli_ProgettaSolareTermico_2013(GUID)
@@ -168,7 +168,7 @@ Partial Public Class frmTermolog
         CtrHOME_Centrali1.SpostaGIU_Generatore()
     End Sub
 
-    Private Sub CtrHOME_Centrali1_Selezionata_Cambiata()
+    Private Sub CtrHOME_Centrali1_Selezionata_Cambiata() Handles CtrHOME_Centrali1.Selezionata_Cambiata
         Impianto_Aggiorna_Abilitazione_Pulsanti_Generazione()
     End Sub
 
