@@ -146,7 +146,7 @@ Public Class ctrLeZone_Servizio_T
 
     ''' <summary>
     ''' Rebuilds the whole tree from ClGlobal. Group nodes are tagged "1" lifts, "2" goods lifts,
-    ''' "3" escalators, "4" lighting and "5" BACS. Item nodes carry the item Guid as Name, and
+    ''' "3" escalators, "4" lighting, "5" BACS and "6" stair lifts. Item nodes carry the item Guid as Name, and
     ''' MostraSelezione and Elimina dispatch on the parent's Tag.
     ''' </summary>
     Public Sub Carica_Griglia(ByVal mantieniSelezione As Boolean)
@@ -203,6 +203,14 @@ Public Class ctrLeZone_Servizio_T
             CH_T.Style = pStileBold
             AdvTree1.Nodes.Add(CH_T)
             Call Mostra_ScaleMobili(CH_T, "")
+
+            CH_T = New DevComponents.AdvTree.Node("Montascale")
+            CH_T.Tag = "6"
+            CH_T.Expanded = True
+            CH_T.Image = Archivi.My.Resources.ascensore_16
+            CH_T.Style = pStileBold
+            AdvTree1.Nodes.Add(CH_T)
+            Call Mostra_MontaScale(CH_T, "")
 
         End If
 
@@ -345,6 +353,9 @@ Public Class ctrLeZone_Servizio_T
             Case "5"
                 CtrBACS_Calcolo1.Calcola()
                 Call Mostra_BACS_Calcolo()
+            Case "6"
+                Call Mostra_Elenco(3)
+                Exit Sub
             Case Else
                 Dim iNameSelezionato As String = AdvTree1.SelectedNode.Name
                 Select Case AdvTree1.SelectedNode.Parent.Tag
@@ -356,6 +367,9 @@ Public Class ctrLeZone_Servizio_T
                         Exit Sub
                     Case "3"
                         Call Mostra_ScalaMobile(iNameSelezionato)
+                        Exit Sub
+                    Case "6"
+                        Call Mostra_MontaScale(iNameSelezionato)
                         Exit Sub
                     Case "4"
                         Call Mostra_Illuminazione()
@@ -376,7 +390,7 @@ Public Class ctrLeZone_Servizio_T
     End Sub
 
     ''' <summary>
-    ''' Fills the read-only list for a group: cosa 0 is lifts, 1 is goods lifts and 2 is escalators.
+    ''' Fills the read-only list for a group: cosa 0 is lifts, 1 is goods lifts, 2 is escalators and 3 is stair lifts.
     ''' Row 0 is the header and columns 1 to 6 hold the data.
     ''' </summary>
     Private Sub Mostra_Elenco(ByVal cosa As Integer)
@@ -430,6 +444,17 @@ Public Class ctrLeZone_Servizio_T
                     GridElenco.Item(GridElenco.RowCount, 4).Text = Archivi.Globale.GetEnumDescription(el.Tipologia)
                     GridElenco.Item(GridElenco.RowCount, 5).Text = Archivi.Globale.GetEnumDescription(el.DestinazioneUso)
                     GridElenco.Item(GridElenco.RowCount, 6).Text = Archivi.Globale.GetEnumDescription(el.TipoFunzionamento)
+                    GridElenco.Item(GridElenco.RowCount, 0).Borders.Left = New GridBorder(GridBorderStyle.DashDotDot, Color.FromArgb(230, 230, 230))
+                Next
+            Case 3
+                For Each el As MontaScala In ClGlobal.edificio.Trasporto_MontaScale
+                    GridElenco.RowCount += 1
+                    GridElenco.Item(GridElenco.RowCount, 1).Text = el.Nome
+                    GridElenco.Item(GridElenco.RowCount, 2).Text = el.Nasc.ToString
+                    GridElenco.Item(GridElenco.RowCount, 3).Text = el.P.ToString("N0")
+                    GridElenco.Item(GridElenco.RowCount, 4).Text = Archivi.Globale.GetEnumDescription(el.Tipologia)
+                    GridElenco.Item(GridElenco.RowCount, 5).Text = Archivi.Globale.GetEnumDescription(el.DestinazioneUso)
+                    GridElenco.Item(GridElenco.RowCount, 6).Text = Archivi.Globale.GetEnumDescription(el.TipologiaIlluminazione)
                     GridElenco.Item(GridElenco.RowCount, 0).Borders.Left = New GridBorder(GridBorderStyle.DashDotDot, Color.FromArgb(230, 230, 230))
                 Next
         End Select
@@ -714,6 +739,9 @@ Public Class ctrLeZone_Servizio_T
                 Exit Sub
             Case "5"
                 Exit Sub
+            Case "6"
+                Call Elimina_Montascale("")
+                Exit Sub
             Case Else
                 Dim iNameSelezionato As String = AdvTree1.SelectedNode.Name
                 Select Case AdvTree1.SelectedNode.Parent.Tag
@@ -725,6 +753,9 @@ Public Class ctrLeZone_Servizio_T
                         Exit Sub
                     Case "3"
                         Call Elimina_ScalaMobile(iNameSelezionato)
+                        Exit Sub
+                    Case "6"
+                        Call Elimina_Montascale(iNameSelezionato)
                         Exit Sub
                     Case Else
                         Exit Sub

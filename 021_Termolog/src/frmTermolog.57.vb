@@ -474,7 +474,7 @@ Partial Public Class frmTermolog
         CtrHOME_Servizio_T1.Nuovo_Montascale()
     End Sub
 
-    ''' <summary>Deletes the lift, goods lift or escalator selected in the transport tree (or all of a group).</summary>
+    ''' <summary>Deletes the lift, goods lift, escalator or stair lift selected in the transport tree (or all of a group).</summary>
     Private Sub btnTrasporto_Elimina_Click(sender As Object, e As EventArgs) Handles btnTrasporto_Elimina.Click
         On Error Resume Next
         CtrHOME_Servizio_T1.CtrLeZone_Servizio_T1.Elimina()
