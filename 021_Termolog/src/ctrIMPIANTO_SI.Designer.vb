@@ -53,6 +53,8 @@ Partial Class ctrIMPIANTO_SI
 		Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
 		Me.txtNome = New DevComponents.DotNetBar.Controls.TextBoxX()
 		Me.txtCodice = New DevComponents.DotNetBar.Controls.TextBoxX()
+		Me.lblCodice = New System.Windows.Forms.Label()
+		Me.lblNome = New System.Windows.Forms.Label()
 		Me.chkAttivaSI = New DevComponents.DotNetBar.Controls.CheckBoxX()
 		Me.tipSI = New RensaTra.Controlli.LogicalTipBox(Me.components)
 		Me.tipCodice = New RensaTra.Controlli.LogicalTipBox(Me.components)
@@ -323,6 +325,16 @@ Partial Class ctrIMPIANTO_SI
 		resources.ApplyResources(Me.lblPrioritaRamificazioni, "lblPrioritaRamificazioni")
 		Me.lblPrioritaRamificazioni.Name = "lblPrioritaRamificazioni"
 		'
+		'lblCodice
+		'
+		resources.ApplyResources(Me.lblCodice, "lblCodice")
+		Me.lblCodice.Name = "lblCodice"
+		'
+		'lblNome
+		'
+		resources.ApplyResources(Me.lblNome, "lblNome")
+		Me.lblNome.Name = "lblNome"
+		'
 		'txtNome
 		'
 		'
@@ -397,6 +409,8 @@ Partial Class ctrIMPIANTO_SI
 		Me.PanelSI.Controls.Add(Me.TableLayoutPanel1)
 		Me.PanelSI.Controls.Add(Me.txtCodice)
 		Me.PanelSI.Controls.Add(Me.txtNome)
+		Me.PanelSI.Controls.Add(Me.lblCodice)
+		Me.PanelSI.Controls.Add(Me.lblNome)
 		Me.PanelSI.Controls.Add(Me.FlowLayoutPanel1)
 		Me.PanelSI.Controls.Add(Me.tipRipartizione)
 		Me.PanelSI.Controls.Add(Me.chkRipartizione)
@@ -537,6 +551,8 @@ Partial Class ctrIMPIANTO_SI
     Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents txtCodice As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents txtNome As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents lblCodice As System.Windows.Forms.Label
+    Friend WithEvents lblNome As System.Windows.Forms.Label
     Private WithEvents TableLayoutPanel1 As TableLayoutPanel
     Private WithEvents Panel_Idronico As Panel
     Private WithEvents Panel_Aeraulico As Panel
