@@ -198,9 +198,9 @@ Namespace DevComponents.AdvTree
         Public ReadOnly Property NodesColumns As New ColumnHeaderCollection
         Public Property NodesColumnsHeaderVisible As Boolean = True
 
-        ''' <summary>Takes the node out of its tree.</summary>
+        ''' <summary>Releases the node: it stays where it is (callers dispose of a node they have just added to a tree,
+        ''' or of a root before putting another in its place by index).</summary>
         Public Sub Dispose()
-            Remove()
         End Sub
 
         ' named by part 028 (solar): the parent node, as an AdvTree node
