@@ -59,6 +59,8 @@ Partial Public Class frmTermolog
         ClGlobal.prog = progettoCorrente
         ClGlobal.folderTemp = FolderTemp
         progettoCorrente.Salva(True)
+        ' read back as opening reads a project (its BACS made there)
+        progettoCorrente.Carica()
         ' the report's structures are made of the report's own materials (its editors list them, the surface resistances
         ' are looked up there by name): the new report (its database made anew by the project) takes the archive's
         Archivi.Elementi.clCollezioneMateriali.AggiornaRelazioneConMateriali(True, FolderTemp, False, 0)
