@@ -1290,15 +1290,16 @@ Partial Public Class frmTermolog
     ''' Closes the open project; True when the caller may go on (open another, make a new one, quit). Nothing open:
     ''' True. Unless saltaDomanda, pending changes (ClGlobal.ProgettoModificato) are offered for saving as
     ''' IO_SalvaEComprimi_Relazione offers them when the program saves on its own (No: closed unsaved; Cancel or a
-    ''' failed save: False, the project stays open). liberaFile: the lock this program holds on the project file is
-    ''' removed (one found there at opening stays), so others may open it.
+    ''' failed save: False, the project stays open); the demo version saves nothing (as IO_Salva refuses: its pack
+    ''' would lack the building, and a new project has no file to pack to), so it closes unsaved. liberaFile: the lock
+    ''' this program holds on the project file is removed (one found there at opening stays), so others may open it.
     ''' </summary>
     Private Function IO_Chiudi(Optional ByVal saltaDomanda As Boolean = False, Optional ByVal liberaFile As Boolean = False) As Boolean
         On Error Resume Next
 
         If Not IO_QualcosaAperto() Then Return True
 
-        If Not saltaDomanda AndAlso TERMOLOG.Archivi.ClGlobal.ProgettoModificato Then
+        If Not saltaDomanda AndAlso IO_PuòSalvare(False) AndAlso TERMOLOG.Archivi.ClGlobal.ProgettoModificato Then
             If Not IO_SalvaEComprimi_Relazione(False) Then Return False
         End If
 
