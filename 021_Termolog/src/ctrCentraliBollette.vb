@@ -175,6 +175,7 @@ Public Class ctrCentraliBollette
                 Case 2
                     oNodo.Text = "Energia elettrica"
                     categoria = E_CATEGORIA.ENERGIA_ELETTRICA
+                    unitaMisura = "kWh"
                 Case 3
                     oNodo.Text = "Gasolio"
                     categoria = E_CATEGORIA.GASOLIO
@@ -190,6 +191,7 @@ Public Class ctrCentraliBollette
                 Case 6
                     oNodo.Text = "Teleriscaldamento"
                     categoria = E_CATEGORIA.TELERISCALDAMENTO
+                    unitaMisura = "kWh"
                 Case 7
                     oNodo.Text = "Carbone"
                     categoria = E_CATEGORIA.CARBONE
@@ -205,6 +207,7 @@ Public Class ctrCentraliBollette
                 Case 10
                     oNodo.Text = "Teleraffrescamento"
                     categoria = E_CATEGORIA.TELERAFFRESCAMENTO
+                    unitaMisura = "kWh"
                 Case 11
                     oNodo.Text = "Inventario energetico"
                     ' Marker value for the inventory node. MostraSelezione sends every value of

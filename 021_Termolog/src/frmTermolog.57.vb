@@ -1126,6 +1126,8 @@ Partial Public Class frmTermolog
         ctrBollette1.Dock = DockStyle.Fill
         ctrBollette1.Visible = True
         Application.DoEvents()
+        ' the bills of the unit the energy gap reads them for (frmEnergyGap_Bollette: the building's when heating is centralised)
+        ctrBollette1.guidUI = If(pEdificio.CENTRALIZZATO_Riscaldamento, "", pEdificio.UnitàImmobiliari(0).GUID)
         ctrBollette1.New_Load()
 
         RibbonControl1.Enabled = True

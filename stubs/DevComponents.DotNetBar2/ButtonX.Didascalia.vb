@@ -4,6 +4,7 @@
 Namespace DevComponents.DotNetBar
     Partial Public Class ButtonX
         Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            If DisegnaMarkup(e) Then Return
             MyBase.OnPaint(e)
             If Not String.IsNullOrEmpty(Text) OrElse (String.IsNullOrEmpty(Symbol) AndAlso Image Is Nothing) Then Return
             Dim testo As String = Didascalia()
