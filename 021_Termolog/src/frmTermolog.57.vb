@@ -528,13 +528,13 @@ Partial Public Class frmTermolog
 #Region "ZONA RISCALDATA (nuova)"
 
     ''' <summary>
-    ''' The "new zone" menu's tabular zones with one or two rooms, made as its three- and four-room entries make theirs
-    ''' (frmTermolog.46): the zone written with its rooms, the zone tree brought up to date on it.
+    ''' The "new zone" menu's tabular zones with one or two rooms, made as the zones' table import makes a zone
+    ''' (ctrLeZone.Importa: named, not graphic): the zone written with its rooms, the zone tree brought up to date on it.
     ''' </summary>
     Private Sub btnZone_Nuova_Tabellare_1_2_Click(sender As Object, e As EventArgs) Handles btnZone_Nuova_Tabellare_1.Click, btnZone_Nuova_Tabellare_2.Click
         On Error Resume Next
         If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
-        Dim r As Integer = Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona("", 0, 0, 0, 0, 2.7, 3, True, pEdificio.UnitàImmobiliari(0).GUID, 0, "", Nothing)
+        Dim r As Integer = Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona(My.Resources.Zona & " " & (progettoCorrente.IstanzaProprieta.gb_numZone + 1), 0, 0, 0, 0, 2.7, 3, False, pEdificio.UnitàImmobiliari(0).GUID, 0, "", Nothing)
         For i As Integer = 1 To If(sender Is btnZone_Nuova_Tabellare_2, 2, 1)
             Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaLocale(r, "Locale " & i, 0, 0, 0)
         Next
