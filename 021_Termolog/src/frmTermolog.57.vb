@@ -1021,6 +1021,20 @@ Partial Public Class frmTermolog
 
     Private Sub btnInvolucro_Calcolo_HPrimoT_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_HPrimoT.Click
         On Error Resume Next
+        ' a new building's (or a first-level renovation's) structures all count in H'T, as the calculation counts them (their
+        ' "oggetto di intervento" cannot be ticked for these works): the H'T alert first, whose Abilita ticks them all (read
+        ' again here) and whose Strutture goes to the structures instead
+        If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione OrElse progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Then
+            Using a As New frmAlertHprimoT(File_DB)
+                Select Case a.ShowDialog(Me)
+                    Case DialogResult.No
+                        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+                    Case DialogResult.Yes
+                        newTabStrutture.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+                        Exit Sub
+                End Select
+            End Using
+        End If
         IO_AutoSave_InibisciTemporaneo(True)
         Using f As New FrmHprimoT(Nothing, Nothing)
             f.Owner = Me
