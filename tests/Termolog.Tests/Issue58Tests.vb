@@ -67,9 +67,14 @@ Public Class Issue58Tests
     ' for heating not centralised).
     <Fact> Sub Le_bollette_della_scheda_sono_quelle_dell_energy_gap()
         Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
+        Dim bollette As DIAGNOSI.clBollette
         f.Show()
-        Campo(f, "NewTABBolletteN").RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
-        Dim bollette = CType(Campo(Campo(Campo(f, "ctrBollette1"), "CtrBollette1"), "Bollette"), DIAGNOSI.clBollette)
+        Try
+            Campo(f, "NewTABBolletteN").RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+            bollette = CType(Campo(Campo(Campo(f, "ctrBollette1"), "CtrBollette1"), "Bollette"), DIAGNOSI.clBollette)
+        Finally
+            f.Hide()
+        End Try
         Assert.False(ClGlobal.edificio.CENTRALIZZATO_Riscaldamento)
         Assert.Same(bollette, ClGlobal.edificio.GetBolletta(bollette.Categoria, ClGlobal.edificio.UnitàImmobiliari(0).GUID))
     End Sub
