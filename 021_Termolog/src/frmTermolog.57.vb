@@ -528,13 +528,13 @@ Partial Public Class frmTermolog
 #Region "ZONA RISCALDATA (nuova)"
 
     ''' <summary>
-    ''' The "new zone" menu's tabular zones with one or two rooms, made as its three- and four-room entries make theirs
-    ''' (frmTermolog.46): the zone written with its rooms, the zone tree brought up to date on it.
+    ''' The "new zone" menu's tabular zones with one or two rooms, made as the zones' table import makes a zone
+    ''' (ctrLeZone.Importa: named, not graphic): the zone written with its rooms, the zone tree brought up to date on it.
     ''' </summary>
     Private Sub btnZone_Nuova_Tabellare_1_2_Click(sender As Object, e As EventArgs) Handles btnZone_Nuova_Tabellare_1.Click, btnZone_Nuova_Tabellare_2.Click
         On Error Resume Next
         If CtrHOME_Zone1.CtrLeZone1.isLocked Then Exit Sub
-        Dim r As Integer = Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona("", 0, 0, 0, 0, 2.7, 3, True, pEdificio.UnitàImmobiliari(0).GUID, 0, "", Nothing)
+        Dim r As Integer = Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaZona(My.Resources.Zona & " " & (progettoCorrente.IstanzaProprieta.gb_numZone + 1), 0, 0, 0, 0, 2.7, 3, False, pEdificio.UnitàImmobiliari(0).GUID, 0, "", Nothing)
         For i As Integer = 1 To If(sender Is btnZone_Nuova_Tabellare_2, 2, 1)
             Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaLocale(r, "Locale " & i, 0, 0, 0)
         Next
@@ -1021,6 +1021,20 @@ Partial Public Class frmTermolog
 
     Private Sub btnInvolucro_Calcolo_HPrimoT_Click(sender As Object, e As EventArgs) Handles btnInvolucro_Calcolo_HPrimoT.Click
         On Error Resume Next
+        ' a new building's (or a first-level renovation's) structures all count in H'T, as the calculation counts them (their
+        ' "oggetto di intervento" cannot be ticked for these works): the H'T alert first, whose Abilita ticks them all (read
+        ' again here) and whose Strutture goes to the structures instead
+        If progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Nuova_costruzione_o_demolizione_e_ricostruzione OrElse progettoCorrente.TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_primo_livello Then
+            Using a As New frmAlertHprimoT(File_DB)
+                Select Case a.ShowDialog(Me)
+                    Case DialogResult.No
+                        clDati.AggiornaDati_Comune_Zone_Strutture(FolderTemp, progettoCorrente)
+                    Case DialogResult.Yes
+                        newTabStrutture.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+                        Exit Sub
+                End Select
+            End Using
+        End If
         IO_AutoSave_InibisciTemporaneo(True)
         Using f As New FrmHprimoT(Nothing, Nothing)
             f.Owner = Me
@@ -1126,6 +1140,8 @@ Partial Public Class frmTermolog
         ctrBollette1.Dock = DockStyle.Fill
         ctrBollette1.Visible = True
         Application.DoEvents()
+        ' the bills of the unit the energy gap reads them for (frmEnergyGap_Bollette: the building's when heating is centralised)
+        ctrBollette1.guidUI = If(pEdificio.CENTRALIZZATO_Riscaldamento, "", pEdificio.UnitàImmobiliari(0).GUID)
         ctrBollette1.New_Load()
 
         RibbonControl1.Enabled = True
@@ -1290,15 +1306,16 @@ Partial Public Class frmTermolog
     ''' Closes the open project; True when the caller may go on (open another, make a new one, quit). Nothing open:
     ''' True. Unless saltaDomanda, pending changes (ClGlobal.ProgettoModificato) are offered for saving as
     ''' IO_SalvaEComprimi_Relazione offers them when the program saves on its own (No: closed unsaved; Cancel or a
-    ''' failed save: False, the project stays open). liberaFile: the lock this program holds on the project file is
-    ''' removed (one found there at opening stays), so others may open it.
+    ''' failed save: False, the project stays open); the demo version saves nothing (as IO_Salva refuses: its pack
+    ''' would lack the building, and a new project has no file to pack to), so it closes unsaved. liberaFile: the lock
+    ''' this program holds on the project file is removed (one found there at opening stays), so others may open it.
     ''' </summary>
     Private Function IO_Chiudi(Optional ByVal saltaDomanda As Boolean = False, Optional ByVal liberaFile As Boolean = False) As Boolean
         On Error Resume Next
 
         If Not IO_QualcosaAperto() Then Return True
 
-        If Not saltaDomanda AndAlso TERMOLOG.Archivi.ClGlobal.ProgettoModificato Then
+        If Not saltaDomanda AndAlso IO_PuòSalvare(False) AndAlso TERMOLOG.Archivi.ClGlobal.ProgettoModificato Then
             If Not IO_SalvaEComprimi_Relazione(False) Then Return False
         End If
 
