@@ -10,7 +10,17 @@ Namespace DevComponents.DotNetBar
         Public Property Tooltip As String = ""
 
         Public Property Style As eDotNetBarStyle
+        Private _colorTable As eButtonColor
+        ' The White colour table draws the button white, whatever its BackColor.
         Public Property ColorTable As eButtonColor
+            Get
+                Return _colorTable
+            End Get
+            Set(value As eButtonColor)
+                _colorTable = value
+                If value = eButtonColor.White Then BackColor = System.Drawing.Color.White
+            End Set
+        End Property
         Public Property FocusCuesEnabled As Boolean
         Public Property ImageFixedSize As System.Drawing.Size
         Public Property PopupSide As ePopupSide

@@ -26,5 +26,18 @@ Namespace DevComponents.DotNetBar.Controls
                 Text = If(Integer.TryParse(value, code), ChrW(code).ToString(), value)
             End Set
         End Property
+
+        ' The symbol font is not at hand: as ButtonX, the box shows a caption from its name (btnhoverElimina: Elimina,
+        ' btnHoverUp: Up), shrunk to fit; a designer's default name says nothing.
+        Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
+            Dim testo As String = System.Text.RegularExpressions.Regex.Replace(If(Name, ""), "^[a-z]*(Hover)?(?=[A-Z])", "")
+            If testo = "" OrElse System.Text.RegularExpressions.Regex.IsMatch(testo, "^SymbolBox\d*$") Then Return
+            Dim f As System.Drawing.Font = Font
+            Do While f.Size > 6 AndAlso System.Windows.Forms.TextRenderer.MeasureText(testo, f).Width > Width - 2
+                f = New System.Drawing.Font(f.FontFamily, f.Size - 1)
+            Loop
+            System.Windows.Forms.TextRenderer.DrawText(e.Graphics, testo, f, ClientRectangle, ForeColor,
+                System.Windows.Forms.TextFormatFlags.HorizontalCenter Or System.Windows.Forms.TextFormatFlags.VerticalCenter)
+        End Sub
     End Class
 End Namespace

@@ -13,11 +13,6 @@ Namespace Syncfusion.Windows.Forms.Grid
         Private pTopRow As Integer = -1
         Private pBarre As ScrollBars = ScrollBars.None
 
-        Protected Overrides Sub OnCellEnter(e As System.Windows.Forms.DataGridViewCellEventArgs)
-            MyBase.OnCellEnter(e)
-            RaiseEvent CurrentCellActivated(Me, EventArgs.Empty)
-        End Sub
-
         Protected Overrides Sub OnScroll(e As System.Windows.Forms.ScrollEventArgs)
             MyBase.OnScroll(e)
             Dim riga = FirstDisplayedScrollingRowIndex

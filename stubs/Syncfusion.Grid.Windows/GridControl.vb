@@ -323,10 +323,11 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Property ShowColumnHeaders As Boolean
             Get
-                Return ColumnHeadersVisible
+                Return Model.Properties.ColHeaders
             End Get
             Set(value As Boolean)
-                ColumnHeadersVisible = value
+                Model.Properties.ColHeaders = value
+                ShowModel()
             End Set
         End Property
 
@@ -385,13 +386,14 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Set
         End Property
 
-        ' Shows the model: row headers (unless turned off or hidden), columns (hidden ones not) with their widths, rows with their heights, the controls cells hold over their rows.
+        ' Shows the model: row and column headers (unless turned off or hidden), columns (hidden ones not) with their widths, rows with their heights, the controls cells hold over their rows.
         Private Sub ShowModel()
             If updating > 0 Then Return
             ' the rows shown stay, with the current cell and the edit in it, as the real grid keeps them, unless the columns change
             If ColumnCount <> Model.ColCount Then MyBase.RowCount = 0
             ColumnCount = Model.ColCount
             RowHeadersVisible = Model.Properties.RowHeaders AndAlso Not Model.HideCols(0)
+            ColumnHeadersVisible = Model.Properties.ColHeaders AndAlso Not Model.HideRows(0)
             For c As Integer = 1 To Model.ColCount
                 MostraCombo(c)
                 Columns(c - 1).HeaderText = Model(0, c).Text
@@ -446,6 +448,8 @@ Namespace Syncfusion.Windows.Forms.Grid
             If Not MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick) Then Return False
             If columnIndex >= 0 AndAlso rowIndex >= 0 Then
                 Model.CurrentCell.MoveTo(rowIndex + 1, columnIndex + 1)
+                ' the cell made active is the one moved to
+                RaiseEvent CurrentCellActivated(Me, EventArgs.Empty)
                 RaiseEvent CurrentCellMoved(Me, New GridCurrentCellMovedEventArgs(rowIndex + 1, columnIndex + 1))
             End If
             Return True
@@ -470,7 +474,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         Protected Overrides Sub OnCellBeginEdit(e As System.Windows.Forms.DataGridViewCellCancelEventArgs)
             Dim a As New GridCurrentCellActivatingEventArgs(e.RowIndex + 1, e.ColumnIndex + 1)
             RaiseEvent CurrentCellActivating(Me, a)
-            e.Cancel = e.Cancel OrElse a.Cancel OrElse CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1)
+            ' a Static or read-only cell takes no typing
+            Dim cella = Model(e.RowIndex + 1, e.ColumnIndex + 1)
+            e.Cancel = e.Cancel OrElse a.Cancel OrElse CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1) OrElse String.Equals(cella.CellType, GridCellTypeName.Static, StringComparison.OrdinalIgnoreCase) OrElse cella.[ReadOnly]
             If Not e.Cancel Then e.Cancel = AvviaModifica()
             MyBase.OnCellBeginEdit(e)
         End Sub
@@ -567,10 +573,17 @@ Namespace Syncfusion.Windows.Forms.Grid
             parts = ChiediDisegno(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1, parts)
             Dim spunta = CasellaDiSpunta(e.RowIndex + 1, e.ColumnIndex + 1)
             If spunta Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.ContentForeground
+            Dim primo As System.Drawing.Point
+            Dim area = AreaCoperta(e.RowIndex + 1, e.ColumnIndex + 1, e.CellBounds, primo)
+            Dim intestazione = If(e.ColumnIndex < 0 AndAlso e.RowIndex >= 0, Model(e.RowIndex + 1, 0).Text, "")
+            If area.HasValue Then parts = parts And Not (System.Windows.Forms.DataGridViewPaintParts.ContentForeground Or System.Windows.Forms.DataGridViewPaintParts.Border)
+            If intestazione <> "" Then parts = parts And Not System.Windows.Forms.DataGridViewPaintParts.ContentForeground
             ' the cell's content is drawn within the cell (a combo cell's long text would run on past it)
             Dim stato = e.Graphics.Save()
             e.Graphics.IntersectClip(e.CellBounds)
             e.Paint(e.ClipBounds, parts)
+            If area.HasValue Then DisegnaCoperta(e, area.Value, primo)
+            If intestazione <> "" Then DisegnaIntestazioneRiga(e, intestazione)
             e.Graphics.Restore(stato)
             If spunta Then DisegnaSpunta(e.Graphics, e.CellBounds, e.RowIndex + 1, e.ColumnIndex + 1)
             e.Handled = True

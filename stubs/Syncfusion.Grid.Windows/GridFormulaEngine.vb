@@ -131,7 +131,8 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim cella = model(riga, col)
             Dim t = If(cella.ValoreFormula, cella.Text)
             If String.IsNullOrEmpty(t) Then Return 0
-            Return Double.Parse(t.Replace(ParseDecimalSeparator, "."c), Globalization.CultureInfo.InvariantCulture)
+            ' the cell's text (and a formula's value) writes its number as the user's culture does
+            Return Double.Parse(t)
         End Function
     End Class
 End Namespace

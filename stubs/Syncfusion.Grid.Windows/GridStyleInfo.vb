@@ -40,8 +40,17 @@ Namespace Syncfusion.Windows.Forms.Grid
         Public Property CellTipText As String = ""
         Public Property Format As String = ""
         Public ReadOnly Property ValidateValue As New GridCellValidateValueInfo
-        ' one pixel of text margin left and right, as the real grid's standard style has
-        Public Property TextMargins As New GridMarginsInfo(1, 0, 1, 0)
+        ' one pixel of text margin left and right, as the real grid's standard style has; a style's margins are its own
+        ' (setting them takes the values of the margins given)
+        Private _textMargins As New GridMarginsInfo(1, 0, 1, 0)
+        Public Property TextMargins As GridMarginsInfo
+            Get
+                Return _textMargins
+            End Get
+            Set(value As GridMarginsInfo)
+                _textMargins = New GridMarginsInfo(value.Left, value.Top, value.Right, value.Bottom)
+            End Set
+        End Property
         Public Property BorderMargins As New GridMarginsInfo
         Public ReadOnly Property CurrencyEdit As New GridCurrencyEditInfo
         Public Property AutoSize As Boolean
@@ -68,7 +77,9 @@ Namespace Syncfusion.Windows.Forms.Grid
         End Property
 
         Friend Function MemberwiseCopy() As Object
-            Return MemberwiseClone()
+            Dim copia = CType(MemberwiseClone(), GridStyleInfo)
+            copia.TextMargins = TextMargins
+            Return copia
         End Function
 
         Public Property Font As GridFontInfo
