@@ -956,7 +956,7 @@ Public Class ctrCalcolo
                             prete = opas(disp.iddb)
                         End If
                         If prete.hre = 0 And prete.hce = 0 And prete.hre = 0 And prete.hri = 0 Then prete.initH(prete.Tipo)
-                        s = PerMotore(clEN_ISO_DIS_52016_Helper.modelloOpaca(prete, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta, Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO))
+                        s = PerMotore(clEN_ISO_DIS_52016_Helper.modelloOpaca(prete, disp.sup - disp.detrai, orario.general.lambda_g, orario.general.Rhoc, disp.orienta, Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO, disp.verso))
 
                         s.Beta = disp.beta
                         s.Gamma = fromOrientaToGamma(disp.orienta, vx, vy)

@@ -10,9 +10,10 @@ Namespace EN_ISO_DIS_52016
 
     ''' <summary>
     ''' Builds a model of an opaque element from its stored thermal data, without rebuilding the
-    ''' layer nodes.
+    ''' layer nodes. Given the unheated space the element faces (localenonrisc), an element not
+    ''' facing "Esterno" or "Terreno" faces that space, as 001's copy of this helper models it.
     ''' </summary>
-    Public Shared Function modelloOpaca(opaca As Elementi.Opaca, Area As Double, lambda_g As Double, Rhoc As Double, orientamento As String, Optional ByVal PosIsolante As Elementi.Opaca.E_POSIZIONE_ISOLANTE = Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO) As clEN_ISO_DIS_52016_Structure
+    Public Shared Function modelloOpaca(opaca As Elementi.Opaca, Area As Double, lambda_g As Double, Rhoc As Double, orientamento As String, Optional ByVal PosIsolante As Elementi.Opaca.E_POSIZIONE_ISOLANTE = Elementi.Opaca.E_POSIZIONE_ISOLANTE.INDETERMINATO, Optional ByVal localenonrisc As String = "") As clEN_ISO_DIS_52016_Structure
         Dim modello As New clEN_ISO_DIS_52016_Structure
         modello.Id = opaca.Id
 
@@ -36,9 +37,27 @@ Namespace EN_ISO_DIS_52016
                 modello.tilt = E_TILT.V
         End Select
 
-        ' "Terreno" marks a ground element. Every other value, including an empty one, is opaque.
+        ' "Terreno" marks a ground element. Every other value, including an empty one, is opaque, unless
+        ' the element faces an unheated space.
         If opaca.DisperdeVerso = "Terreno" Then
             modello.Subtype = E_SUBTYPE.GR
+        ElseIf localenonrisc <> "" AndAlso opaca.DisperdeVerso <> "Esterno" Then
+            ' its reduction factor by the kind of space (an inner room of the zone loses nothing)
+            modello.Subtype = E_SUBTYPE.ZTU
+            modello.ZTU = New clEN_ISO_DIS_52016_ZTU
+            Select Case localenonrisc.ToLower
+                Case "altro impianto", "locale interno"
+                    modello.ZTU.btrx = 0
+                Case "terreno"
+                    modello.ZTU.btrx = 0.45
+                Case "vano scala", "cantina-garage"
+                    modello.ZTU.btrx = 0.4
+                Case "sottotetto"
+                    modello.ZTU.btrx = 0.9
+                Case "altro non riscaldato"
+                    modello.ZTU.btrx = 0.8
+            End Select
+            modello.ZTU.fztc = 1
         Else
             modello.Subtype = E_SUBTYPE.OP
         End If
