@@ -297,16 +297,6 @@ Namespace Contabilizzazione
             MILLESIMI_POTENZA
             <Description("Portata")>
             MILLESIMI_PORTATA
-            ' named by part 012 (heat accounting)
-            CRITERIO_DIRETTO = 4
-            CRITERIO_INVERSO = 5
-            CRITERIO_UMIDO = 6
-            Consumi = 7
-            DIRETTO = 8
-            Fisso = 9
-            UNI10200 = 10
-            VOLONTARIO = 11
-            Volume = 12
         End Enum
         Property RipartizioneUNI10200 As Boolean
             Get

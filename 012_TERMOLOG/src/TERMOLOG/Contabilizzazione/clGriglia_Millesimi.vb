@@ -149,8 +149,8 @@ Public Class clGriglia_Millesimi
     ''' <summary>
     ''' The Occupant column follows Occupante. Under an involuntary-quota criterion without
     ''' UNI10200, the power and need columns hide, and Ripartizione shows unless the criterion is
-    ''' VOLONTARIO. Otherwise Ripartizione hides, power shows only under DIRETTO (never for W), and
-    ''' need shows only under UNI10200.
+    ''' VOLONTARIO. Otherwise Ripartizione hides, power shows only under MILLESIMI_POTENZA (never
+    ''' for W), and need shows only under MILLESIMI_FABBISOGNO.
     ''' </summary>
     Private Sub NascondiColonne()
         On Error Resume Next
@@ -168,19 +168,19 @@ Public Class clGriglia_Millesimi
                 Grid.HideCols(E_COLONNA.Ripartizione) = True
                 Select Case SingoloServizio
                     Case E_SERVIZIO.H
-                        Grid.HideCols(E_COLONNA.CodicePotenza) = Not (.Criterio_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.DIRETTO)
-                        Grid.HideCols(E_COLONNA.Potenza) = Not (.Criterio_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.DIRETTO)
-                        Grid.HideCols(E_COLONNA.Fabbisogno) = Not (.Criterio_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.UNI10200)
+                        Grid.HideCols(E_COLONNA.CodicePotenza) = Not (.Criterio_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA)
+                        Grid.HideCols(E_COLONNA.Potenza) = Not (.Criterio_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA)
+                        Grid.HideCols(E_COLONNA.Fabbisogno) = Not (.Criterio_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO)
 
                     Case E_SERVIZIO.W
                         Grid.HideCols(E_COLONNA.CodicePotenza) = True
                         Grid.HideCols(E_COLONNA.Potenza) = True
-                        Grid.HideCols(E_COLONNA.Fabbisogno) = Not (.Criterio_ServizioW = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.UNI10200)
+                        Grid.HideCols(E_COLONNA.Fabbisogno) = Not (.Criterio_ServizioW = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO)
 
                     Case E_SERVIZIO.C
-                        Grid.HideCols(E_COLONNA.CodicePotenza) = Not (.Criterio_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.DIRETTO)
-                        Grid.HideCols(E_COLONNA.Potenza) = Not (.Criterio_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.DIRETTO)
-                        Grid.HideCols(E_COLONNA.Fabbisogno) = Not (.Criterio_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.UNI10200)
+                        Grid.HideCols(E_COLONNA.CodicePotenza) = Not (.Criterio_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA)
+                        Grid.HideCols(E_COLONNA.Potenza) = Not (.Criterio_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA)
+                        Grid.HideCols(E_COLONNA.Fabbisogno) = Not (.Criterio_ServizioC = Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO)
 
                 End Select
             End If

@@ -173,10 +173,10 @@ Public Class clStampa_Preventivo
         AvanzaProgress("Prospetto millesimale")
 
         Dim filename As String
-        ' Under the VOLONTARIO criterion the requirement-based templates are used, chosen by print
+        ' Under the MILLESIMI_FABBISOGNO criterion the requirement-based templates are used, chosen by print
         ' type. Any other criterion uses the single power-based template whatever the print type.
         ' If the print type matches none of the cases, the generic requirement-based file stays.
-        If Condo.Contabilizzazione.DatiGenerali.Criterio_ServizioH = RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.VOLONTARIO Then
+        If Condo.Contabilizzazione.DatiGenerali.Criterio_ServizioH = RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO Then
             filename = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Contabilizzazione_III_Fabb.doc")
             ' The print type is read from Globale.ilCondo, while the table data come from Condo.
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.TipoStampe

@@ -336,46 +336,46 @@ Public Class ctrContabilizzazione_UI
         Else
             'Riscaldamento Invernale
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.Criterio_ServizioH
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                     gridMillesimi(1, 2).CellType = "TextBox"
                     gridMillesimi(1, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Volume
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
                     gridMillesimi(1, 2).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                     gridMillesimi(1, 3).CellType = "TextBox"
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Fisso
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA
                     gridMillesimi(1, 2).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                     gridMillesimi(1, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
             End Select
 
             'ACS
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.Criterio_ServizioW
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                     gridMillesimi(2, 2).CellType = "TextBox"
                     gridMillesimi(2, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Volume
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
                     gridMillesimi(2, 2).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                     gridMillesimi(2, 3).CellType = "TextBox"
             End Select
 
             'Raffrescamento
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.Criterio_ServizioC
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                     gridMillesimi(3, 2).CellType = "TextBox"
                     gridMillesimi(3, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Volume
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
                     gridMillesimi(3, 2).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                     gridMillesimi(3, 3).CellType = "TextBox"
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Fisso
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA
                     gridMillesimi(3, 2).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                     gridMillesimi(3, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
             End Select
 
             'Ventilazione
             Select Case Globale.ilCondo.Contabilizzazione.DatiGenerali.Criterio_ServizioV
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Consumi, Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_PORTATA
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO, Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_PORTATA
                     gridMillesimi(4, 2).CellType = "TextBox"
                     gridMillesimi(4, 3).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
-                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.Volume
+                Case Archivi.Contabilizzazione.RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
                     gridMillesimi(4, 2).CellType = Syncfusion.Windows.Forms.Grid.GridCellTypeName.Static
                     gridMillesimi(4, 3).CellType = "TextBox"
             End Select
