@@ -1,5 +1,5 @@
 ' Stand-in for Syncfusion's GridControl (continued): a formula cell (cell type "FormulaCell" holding "=...") shows the
-' value its formula computes, in the cell's or column's Format (as a number set as a cell's value shows); its editor opens
+' value its formula computes, in the cell's or column's Format (as a number, set or typed, shows); its editor opens
 ' on the formula itself.
 Namespace Syncfusion.Windows.Forms.Grid
     Partial Public Class GridControl
@@ -9,13 +9,13 @@ Namespace Syncfusion.Windows.Forms.Grid
             Dim cella = Model(e.RowIndex + 1, e.ColumnIndex + 1)
             If MyBase.Rows(e.RowIndex).Cells(e.ColumnIndex).IsInEditMode Then Return
             Dim formato = If(cella.Format <> "", cella.Format, Model.ColStyle(e.ColumnIndex + 1).Format)
+            Dim d As Double
             If Not String.Equals(cella.CellType, GridCellTypeName.FormulaCell, StringComparison.OrdinalIgnoreCase) OrElse Not cella.Text.StartsWith("=") Then
-                ' a number set as the cell's value shows in the Format too
-                If formato <> "" AndAlso IsNumeric(cella.CellValue) AndAlso Not TypeOf cella.CellValue Is String Then e.Value = CDbl(cella.CellValue).ToString(formato) : e.FormattingApplied = True
+                ' a number (set, or typed) shows in the Format too, as FormattedText gives it
+                If formato <> "" AndAlso Double.TryParse(cella.Text, d) Then e.Value = d.ToString(formato) : e.FormattingApplied = True
                 Return
             End If
             Dim valore = DirectCast(Model.CellModels(GridCellTypeName.FormulaCell), GridFormulaCellModel).Engine.Calcola(cella)
-            Dim d As Double
             If formato <> "" AndAlso Double.TryParse(valore, d) Then valore = d.ToString(formato)
             e.Value = valore
             e.FormattingApplied = True
