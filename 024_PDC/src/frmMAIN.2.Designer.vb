@@ -488,7 +488,7 @@ Partial Class frmMAIN
         Me.PanelInput.Location = New System.Drawing.Point(47, 0)
         Me.PanelInput.Name = "PanelInput"
         Me.PanelInput.Padding = New System.Windows.Forms.Padding(42, 25, 42, 0)
-        Me.PanelInput.Size = New System.Drawing.Size(1046, 611)
+        Me.PanelInput.Size = New System.Drawing.Size(1290, 843)
         Me.PanelInput.TabIndex = 7
         '
         'btnAvanti
@@ -810,7 +810,7 @@ Partial Class frmMAIN
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer), CType(CType(57, Byte), Integer))
         Me.CaptionBarHeight = 36
-        Me.ClientSize = New System.Drawing.Size(1093, 641)
+        Me.ClientSize = New System.Drawing.Size(1337, 873)
         Me.Controls.Add(Me.PanelAiuto)
         Me.Controls.Add(Me.PanelInput)
         Me.Controls.Add(Me.PanelBottom)
