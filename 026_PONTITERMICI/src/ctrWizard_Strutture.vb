@@ -327,6 +327,10 @@ Public Class ctrWizard_Strutture
         cmbStrutturaTerziaria.ButtonCustom2.Image = My.Resources.Resources.nuovo_
         cmbStrutturaTerziaria.ButtonCustom2.Visible = True
         cmbStrutturaTerziaria.ButtonCustom2.Tooltip = My.Resources.Crea_un_nuovo_elemento
+        ' The buttons' images are blank here: each button reads what it does.
+        For Each c In {cmbStrutturaPrimaria, cmbStrutturaSecondaria, cmbStrutturaTerziaria}
+            c.ButtonCustom.Text = "Modifica" : c.ButtonCustom2.Text = "Nuova"
+        Next
 
         ' Each preview gets the combo it draws from.
         Me.CtrView_Opaca1.cmbStrutture = cmbStrutturaPrimaria
@@ -411,7 +415,7 @@ Public Class ctrWizard_Strutture
         If Strumenti.Abilitazione.CodiceClienteStrong = 61375 Then
             pi.FileName = Path.Combine("c:\program files (x86)\bralerex epix 12\", "BRALEREX.PontiTermiciArchivi.exe")
         Else
-            pi.FileName = Path.Combine(My.Application.Info.DirectoryPath, "BRALEREX.PontiTermiciArchivi.exe")
+            pi.FileName = Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.PontiTermiciArchivi.exe")
         End If
         pi.Arguments = """" & nomedb & """"
         pi.Arguments &= " """ & ClGlobal.folderTemp & """"

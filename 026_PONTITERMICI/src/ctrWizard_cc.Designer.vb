@@ -485,7 +485,7 @@ Partial Class ctrWizard_cc
         '
         Me.SplitContainer2.Panel2.Controls.Add(Me.SplitContainer1)
         Me.SplitContainer2.Size = New System.Drawing.Size(1049, 536)
-        Me.SplitContainer2.SplitterDistance = 553
+        Me.SplitContainer2.SplitterDistance = 640
         Me.SplitContainer2.TabIndex = 32
         '
         'chkMuffa

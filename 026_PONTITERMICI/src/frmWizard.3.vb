@@ -358,6 +358,9 @@ Partial Public Class frmWizard
         If Not Controlla() Then
             e.Cancel = True
         Else
+            ' Finish before the conditions page was shown: the page is made as when it shows, so
+            ' Crea reads its own values.
+            If ctrWizard_cc1 Is Nothing Then Wizard1_WizardPageChanging(Wizard1, New DevComponents.DotNetBar.WizardCancelPageChangeEventArgs(Wizard1.SelectedPage, WizardPageCC, DevComponents.DotNetBar.eWizardPageChangeSource.Code))
             ' Crea runs before DialogResult is set, so the caller reads a complete bridge after
             ' OK.
             Crea()

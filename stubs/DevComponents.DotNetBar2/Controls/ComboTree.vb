@@ -18,13 +18,15 @@ Namespace DevComponents.DotNetBar.Controls
             Return New InputButtonSettings(Me, b)
         End Function
 
-        ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list.
+        ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list; a
+        ' button with a caption is as wide as its caption.
         Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim x As Integer = ClientSize.Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth
             For Each b In _bottoni.Where(Function(c) c.Parent Is Me)
-                x -= b.Width
-                b.SetBounds(x, 0, b.Width, ClientSize.Height)
+                Dim w As Integer = If(b.Text = "", b.Width, System.Windows.Forms.TextRenderer.MeasureText(b.Text, b.Font).Width + 10)
+                x -= w
+                b.SetBounds(x, 0, w, ClientSize.Height)
             Next
         End Sub
 
