@@ -195,6 +195,8 @@ Partial Public Class Designer2D
         ' The metafile frame is the paper area in pixels, starting at the rulers' start points and
         ' using picMain's device context as reference.
         metaf = New Imaging.Metafile(nomeFile, g.GetHdc, rect, Imaging.MetafileFrameUnit.Pixel)
+        ' The reference context is handed back, so that g can be disposed below.
+        g.ReleaseHdc()
         Dim g1 As Graphics = Graphics.FromImage(metaf)
 
         If metaf Is Nothing OrElse g1 Is Nothing Then
