@@ -351,6 +351,7 @@ Partial Public Class Designer2D
         g1.DrawRectangle(Pens.Silver, 0, 0, g1.VisibleClipBounds.Width - 1, _
                 g1.VisibleClipBounds.Height - 1)
 
+        g1.Dispose()
         metaf.Dispose()
         g.Dispose()
 
