@@ -5,7 +5,7 @@ Imports PONTITERMICI
 Public Class WizardBridgeTests
     Private Shared ReadOnly Privato As Reflection.BindingFlags = Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
-    Private Shared Function Campo(o As Object, nome As String) As Object
+    Friend Shared Function Campo(o As Object, nome As String) As Object
         Return o.GetType().GetProperty(nome, Privato).GetValue(o)
     End Function
 
@@ -15,8 +15,9 @@ Public Class WizardBridgeTests
         Return a
     End Function
 
-    ' the tile chosen, Next through the pages (each fills its lists as it shows), then Finish; messages are closed
-    Private Shared Function PonteDalWizard(tessera As String) As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
+    ' the tile chosen, Next through the pages (each fills its lists as it shows; pagina, when given, acts on each page and
+    ' says whether Finish is pressed there), then Finish; messages are closed
+    Friend Shared Function PonteDalWizard(tessera As String, Optional pagina As Func(Of frmWizard, Boolean) = Nothing) As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM
         Dim archivio = WizardBridgeTests.Archivio()
         ' the archive's materials and structures and the default materials, as frmMain loads them
         TERMOLOG.Archivi.Globale.MaterialiRetrieveFromDB(archivio, Nothing)
@@ -39,6 +40,7 @@ Public Class WizardBridgeTests
             Dim bottone = Function(nome As String) CType(GetType(DevComponents.DotNetBar.Wizard).GetField(nome, Privato).GetValue(wiz), Button)
             For i = 1 To 8
                 Application.DoEvents()
+                If pagina IsNot Nothing AndAlso pagina(w) Then Exit For
                 If bottone("_next").Enabled Then bottone("_next").PerformClick()
             Next
             bottone("_finish").PerformClick()

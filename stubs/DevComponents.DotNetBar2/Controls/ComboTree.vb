@@ -12,7 +12,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton()
 
         Private Function NewCustomButton() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20, .Font = FontPulsanti}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
             _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
@@ -20,6 +20,8 @@ Namespace DevComponents.DotNetBar.Controls
 
         ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list; a
         ' button with a caption is as wide as its caption.
+        ' (drawn in a small font: Mono draws no caption taller than the box)
+        Private Shared ReadOnly FontPulsanti As New System.Drawing.Font(System.Drawing.SystemFonts.DefaultFont.FontFamily, 7)
         Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim x As Integer = ClientSize.Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth
@@ -96,7 +98,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton2()
 
         Private Function NewCustomButton2() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20, .Font = FontPulsanti}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
             _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
