@@ -12,19 +12,23 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property ButtonCustom As InputButtonSettings = NewCustomButton()
 
         Private Function NewCustomButton() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20, .Font = FontPulsanti}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty)
             _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
         End Function
 
-        ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list.
+        ' The custom buttons the box holds, in a row ending at the drop-down arrow, which stays free to open the list; a
+        ' button with a caption is as wide as its caption.
+        ' (drawn in a small font: Mono draws no caption taller than the box)
+        Private Shared ReadOnly FontPulsanti As New System.Drawing.Font(System.Drawing.SystemFonts.DefaultFont.FontFamily, 7)
         Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim x As Integer = ClientSize.Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth
             For Each b In _bottoni.Where(Function(c) c.Parent Is Me)
-                x -= b.Width
-                b.SetBounds(x, 0, b.Width, ClientSize.Height)
+                Dim w As Integer = If(b.Text = "", b.Width, System.Windows.Forms.TextRenderer.MeasureText(b.Text, b.Font).Width + 10)
+                x -= w
+                b.SetBounds(x, 0, w, ClientSize.Height)
             Next
         End Sub
 
@@ -94,7 +98,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public ReadOnly Property ButtonCustom2 As InputButtonSettings = NewCustomButton2()
 
         Private Function NewCustomButton2() As InputButtonSettings
-            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20}
+            Dim b As New System.Windows.Forms.Button With {.Visible = False, .Width = 20, .Font = FontPulsanti}
             AddHandler b.Click, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty)
             _bottoni.Add(b)
             Return New InputButtonSettings(Me, b)
