@@ -74,17 +74,15 @@ Partial Public Class frmStampaProgettoDinamico
 
 #Region "Variabili"
 	''' <summary>
-	''' Both arrays are Nothing until assigned, so reading Length or an element before then throws
-	''' NullReferenceException. Because they are Public, other code can replace a whole array, not
-	''' just change its elements.
+	''' One flag per chapter (cover and chapters 1 to 6) and per attachment (0 to 6) the wizard offers.
+	''' Because they are Public, other code can replace a whole array, not just change its elements.
 	''' </summary>
-	Public arrCapitoli() As Boolean
-	Public arrAllegati() As Boolean
+	Public arrCapitoli(6) As Boolean
+	Public arrAllegati(6) As Boolean
 	''' <summary>
-	''' This list is Nothing until it is created. A List keeps insertion order and accepts duplicate
-	''' entries.
+	''' A List keeps insertion order and accepts duplicate entries.
 	''' </summary>
-	Public listaAllegatiAgg As List(Of String)
+	Public listaAllegatiAgg As New List(Of String)
 	''' <summary>
 	''' These dictionaries are Nothing until created. Add with a key already present throws
 	''' ArgumentException, while assigning through the indexer overwrites the stored value. String

@@ -10,6 +10,18 @@ Namespace Syncfusion.DocIO.DLS
 
 #Region "Load"
         Public Shared Sub Load(doc As WordDocument, stream As System.IO.Stream)
+            ' RTF (as the TX stand-in writes a .doc) is read as DocIO opens it, here as its paragraphs of text.
+            If stream.ReadByte() = AscW("{"c) Then
+                stream.Position = 0
+                Using rtb As New System.Windows.Forms.RichTextBox With {.Rtf = New System.IO.StreamReader(stream, System.Text.Encoding.GetEncoding(1252)).ReadToEnd()}
+                    Dim s = doc.AddSection()
+                    For Each riga In rtb.Lines
+                        s.AddParagraph().AppendText(riga)
+                    Next
+                End Using
+                Return
+            End If
+            stream.Position = 0
             Using pkg = WordprocessingDocument.Open(stream, False)
                 Dim main = pkg.MainDocumentPart
                 doc.Styles.Clear()

@@ -338,7 +338,7 @@ Partial Public Class clEN_ISO_DIS_52016
             firsttimestep = 1
             EndStep = HoursCount()
         Else
-            firsttimestep = general.FromTimeStep + 1 - periodoCalibrazione
+            firsttimestep = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
             EndStep = general.ToTimeStep + 1
         End If
 

@@ -328,9 +328,9 @@ Namespace EN_ISO_DIS_52016
                 myStart = 1
                 myEnd = HoursCount()
             Else
-                ' A sub-range starts periodoCalibrazione steps early as a warm-up. FromTimeStep
-                ' must be at least periodoCalibrazione, otherwise itime − 1 goes negative.
-                myStart = general.FromTimeStep + 1 - periodoCalibrazione
+                ' A sub-range starts periodoCalibrazione steps early as a warm-up, but not before
+                ' the climate's first hour (a January start has no earlier hours).
+                myStart = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
                 myEnd = general.ToTimeStep + 1
             End If
 

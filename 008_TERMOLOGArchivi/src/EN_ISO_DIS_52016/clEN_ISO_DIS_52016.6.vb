@@ -162,7 +162,7 @@ Namespace EN_ISO_DIS_52016
                 iniTime = 1
                 fineTime = HoursCount()
             Else
-                iniTime = general.FromTimeStep + 1 - periodoCalibrazione
+                iniTime = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
                 fineTime = general.ToTimeStep + 1
             End If
             For k = iniTime To fineTime

@@ -132,7 +132,7 @@ Partial Public Class clEN_ISO_DIS_52016
         Else
             ' The range is extended back by the warm-up period, so the first requested hour is
             ' preceded by periodoCalibrazione simulated hours.
-            timeStepInizio = general.FromTimeStep + 1 - periodoCalibrazione
+            timeStepInizio = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
             timeStepFine = general.ToTimeStep + 1
         End If
 
