@@ -424,13 +424,22 @@ Namespace Elementi
         End Function
 
         ''' <summary>
-        ''' Categories of the materials, surface resistances (tipo 0) or the others.
+        ''' Categories of the materials, surface resistances (tipo 0) or the others, each with the tipo of
+        ''' its materials (the highest, where they differ) as the item's InfoAggiuntiva.
         ''' </summary>
         Public Shared Function GetListaCategorie(nomeDB As String, adduttanza As Boolean) As List(Of Strumenti.clElementoComboInfoAggiuntiva)
+            On Error Resume Next
             Dim l As New List(Of Strumenti.clElementoComboInfoAggiuntiva)
-            For Each c In Lista(nomeDB, "SELECT DISTINCT categoria FROM Materiali WHERE categoria<>'' AND tipo" & IIf(adduttanza, "=0", "<>0") & " ORDER BY categoria")
-                l.Add(New Strumenti.clElementoComboInfoAggiuntiva(c, ""))
-            Next
+            Dim conn As SqlCeConnection = clHelperDBSqlCE.getConnection(nomeDB)
+            Using cmd As SqlCeCommand = conn.CreateCommand
+                cmd.CommandText = "SELECT categoria, MAX(tipo) FROM Materiali WHERE categoria<>'' AND tipo" & IIf(adduttanza, "=0", "<>0") & " GROUP BY categoria ORDER BY categoria"
+                Dim r As SqlCeDataReader = cmd.ExecuteReader
+                While r.Read
+                    l.Add(New Strumenti.clElementoComboInfoAggiuntiva(CStr(r(0)), CStr(r(1))))
+                End While
+                r.Close()
+            End Using
+            conn.Close()
             Return l
         End Function
 
