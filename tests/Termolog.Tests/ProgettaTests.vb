@@ -28,6 +28,6 @@ Public Class ProgettaTests
     <Fact>
     Public Sub Materiali_VetroSenzaMaterialiOpachi()
         Dim tree = Albero(True)
-        Assert.Equal({"Adduttanze (6)"}, tree.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
+        Assert.Equal({"Adduttanze (6)", "Gas (5)", "Vetri (2)"}, tree.Nodes.Cast(Of DevComponents.AdvTree.Node).Select(Function(n) n.Text).ToArray())
     End Sub
 End Class
