@@ -114,11 +114,13 @@ Namespace DevComponents.DotNetBar.Controls
             If DropDownStyle <> System.Windows.Forms.ComboBoxStyle.DropDownList AndAlso IsHandleCreated Then [Select](0, 0)
         End Sub
 
-        ' Escape closes the list and leaves the choice as it was, as in the real control: Mono's text part forgets the chosen
-        ' index on any character it gets, so the Escape character does not reach it.
+        ' Enter and Escape close the list and leave the choice as it was, as in the real control: Mono's text part forgets the
+        ' chosen index on any character it gets, and a list without one looks the character up among its items (matching a
+        ' "-" item), so their characters reach neither.
         Protected Overrides Sub OnKeyPress(e As System.Windows.Forms.KeyPressEventArgs)
-            MyBase.OnKeyPress(e)
-            If e.KeyChar = ChrW(27) Then e.Handled = True
+            Dim tasto As Boolean = e.KeyChar = ChrW(13) OrElse e.KeyChar = ChrW(27)
+            If Not tasto OrElse DropDownStyle <> System.Windows.Forms.ComboBoxStyle.DropDownList Then MyBase.OnKeyPress(e)
+            If tasto Then e.Handled = True
         End Sub
     End Class
 End Namespace
