@@ -65,15 +65,15 @@ Public Class frmDimVasoChiuso
     End Function
 
     Private Sub frmDimVasoChiuso_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        ' The buffered values of the last calculation come first; the page's fields fill the empty or zero ones (an unset buffer is stored as 0).
-        txtVH2O.Text = leggi(pagina & "_buf_dVH2O")
-        txtTm.Text = leggi(pagina & "_buf_dTm")
-        txtP1.Text = leggi(pagina & "_buf_dVCP1")
-        txtP2.Text = leggi(pagina & "_buf_dVCP2")
-        If Val(txtVH2O.Text.Replace(",", ".")) = 0 Then txtVH2O.Text = leggi(chiave("contenuto"))
-        If Val(txtTm.Text.Replace(",", ".")) = 0 Then txtTm.Text = leggi(chiave("temperatura"))
-        If Val(txtP1.Text.Replace(",", ".")) = 0 Then txtP1.Text = leggi(chiave("precarica"))
-        If Val(txtP2.Text.Replace(",", ".")) = 0 Then txtP2.Text = leggi(chiave("taratura"))
+        ' The page's fields come first; the buffered values of the last calculation fill the empty or zero ones (an unset field is stored as 0).
+        txtVH2O.Text = leggi(chiave("contenuto"))
+        txtTm.Text = leggi(chiave("temperatura"))
+        txtP1.Text = leggi(chiave("precarica"))
+        txtP2.Text = leggi(chiave("taratura"))
+        If Val(txtVH2O.Text.Replace(",", ".")) = 0 Then txtVH2O.Text = leggi(pagina & "_buf_dVH2O")
+        If Val(txtTm.Text.Replace(",", ".")) = 0 Then txtTm.Text = leggi(pagina & "_buf_dTm")
+        If Val(txtP1.Text.Replace(",", ".")) = 0 Then txtP1.Text = leggi(pagina & "_buf_dVCP1")
+        If Val(txtP2.Text.Replace(",", ".")) = 0 Then txtP2.Text = leggi(pagina & "_buf_dVCP2")
         VC_Calcola()
     End Sub
 
