@@ -78,7 +78,6 @@ Partial Class CompilaCombo
         Me.lblTesto.Location = New System.Drawing.Point(0, 0)
         Me.lblTesto.Margin = New System.Windows.Forms.Padding(0)
         Me.lblTesto.Name = "lblTesto"
-        Me.tbl.SetRowSpan(Me.lblTesto, 2)
         Me.lblTesto.Size = New System.Drawing.Size(214, 29)
         Me.lblTesto.Style = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
         Me.lblTesto.TabIndex = 0

@@ -90,7 +90,7 @@ Partial Class CompilaNumero
         Me.txtNumero.Margin = New System.Windows.Forms.Padding(0)
         Me.txtNumero.Name = "txtNumero"
         Me.txtNumero.PreventEnterBeep = True
-        Me.txtNumero.Size = New System.Drawing.Size(140, 21)
+        Me.txtNumero.Size = New System.Drawing.Size(100, 21)
         Me.txtNumero.StileNumerico = LOGICAL_ControlliBase.Controlli.StileTestoNumerico.Numerico
         Me.txtNumero.TabIndex = 0
         Me.txtNumero.TipoArrotondamento = LOGICAL_ControlliBase.Controlli.TipoArrotondamento.NessunArrotondamento
