@@ -60,7 +60,10 @@ Namespace DevComponents.DotNetBar
                 ElseIf it.Visible Then
                     ' a text in markup (<br/>, <font>...) shown as its plain words
                     Dim testo = System.Text.RegularExpressions.Regex.Replace(If(it.Text, ""), "<br\s*/?>", " - ", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-                    dd.Items.Add(System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", "")), Nothing, Sub() it.RaiseClick())
+                    ' a check box item is shown with its check and clicked as the user clicks it (it turns over)
+                    Dim casella = TryCast(it, CheckBoxItem)
+                    Dim voce = dd.Items.Add(System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", "")), Nothing, Sub() If casella IsNot Nothing Then casella.CliccatoDallUtente() Else it.RaiseClick())
+                    If casella IsNot Nothing Then DirectCast(voce, System.Windows.Forms.ToolStripMenuItem).Checked = casella.Checked
                 End If
             Next
             AddHandler dd.Closing, Sub(s, e)
