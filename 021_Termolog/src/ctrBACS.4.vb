@@ -84,8 +84,9 @@ Partial Public Class ctrBACS
     ''' </summary>
     Private Sub ResizeCombo()
         On Error Resume Next
-        ' One Graphics from this control measures every table and is disposed when the block ends.
-        Using g As Graphics = Me.CreateGraphics
+        ' One Graphics, on a bitmap, measures every table and is disposed when the block ends (this runs in the
+        ' constructor: the control's own CreateGraphics would make its window before it has a parent, which Mono keeps hidden).
+        Using g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
             ResizeCombo(tblH, g)
             ResizeCombo(tblW, g)
             ResizeCombo(tblC, g)
