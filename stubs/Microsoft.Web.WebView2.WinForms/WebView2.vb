@@ -6,7 +6,7 @@ Namespace Microsoft.Web.WebView2.WinForms
         Inherits System.Windows.Forms.Panel
         Implements System.ComponentModel.ISupportInitialize
 
-        Private ReadOnly link As New System.Windows.Forms.LinkLabel With {.Dock = System.Windows.Forms.DockStyle.Fill, .TextAlign = System.Drawing.ContentAlignment.MiddleCenter}
+        Private ReadOnly link As New System.Windows.Forms.LinkLabel With {.Dock = System.Windows.Forms.DockStyle.Fill}
         Private _core As CoreWebView2
 
         Public Event CoreWebView2InitializationCompleted As EventHandler(Of CoreWebView2InitializationCompletedEventArgs)
@@ -16,7 +16,12 @@ Namespace Microsoft.Web.WebView2.WinForms
 
         Public Sub New()
             Controls.Add(link)
-            AddHandler link.LinkClicked, Sub(s, e) If _core IsNot Nothing AndAlso _core.Source <> "about:blank" Then Process.Start(_core.Source)
+            ' Where the machine has no browser to open the page (Mono finds no xdg-open), the click leaves the address as it is.
+            AddHandler link.LinkClicked, Sub(s, e)
+                                             Try : If _core IsNot Nothing AndAlso _core.Source <> "about:blank" Then Process.Start(_core.Source)
+                                             Catch ex As System.ComponentModel.Win32Exception
+                                             End Try
+                                         End Sub
         End Sub
 
         Public Property CreationProperties As CoreWebView2CreationProperties
