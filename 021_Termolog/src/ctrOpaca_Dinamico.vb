@@ -52,7 +52,7 @@ Public Class ctrOpaca_Dinamico
         Me.MotoreOrario_SimulaStruttura(Archivi.Elementi.Opaca.E_POSIZIONE_ISOLANTE.IE)
     End Sub
 
-    Private Sub PanelMotoreOrario_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs)
+    Private Sub PanelMotoreOrario_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PanelMotoreOrario.Paint
         e.Graphics.DrawLine(Pens.Silver, 0, PicSchemaRC.Bottom + 1, PanelMotoreOrario.Width, PicSchemaRC.Bottom + 1)
     End Sub
 

@@ -121,7 +121,7 @@ Public Class ctrOpaca_Norma
         Call Controllo_Comune_Limiti()
     End Sub
 
-    Private Sub cmbLimiti_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub cmbLimiti_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbLimiti.SelectedIndexChanged
         Call Controllo_Comune_Limiti()
     End Sub
 
@@ -200,7 +200,7 @@ Public Class ctrOpaca_Norma
 
     End Sub
 
-    Private Sub cmbOrientamento_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbOrientamento_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbOrientamento.SelectedIndexChanged
 
         On Error Resume Next
         If Me.cmbOrientamento.Tag <> "" Then Exit Sub

@@ -548,7 +548,7 @@ itsOver:
     ''' Hover zones use a fixed width of 150 (x 30 to 180) instead of the panel width, so only the
     ''' left part of each row answers.
     ''' </summary>
-    Private Sub PicTrasmittanza_MouseMove(sender As Object, e As MouseEventArgs)
+    Private Sub PicTrasmittanza_MouseMove(sender As Object, e As MouseEventArgs) Handles PicTrasmittanza.MouseMove
         On Error Resume Next
         Dim VetroBool As Boolean = Me.isVetro
         Dim ycentro(4) As Single

@@ -533,7 +533,7 @@ Partial Public Class frmInserisciStrutturaIG
 #End Region
 
 #Region "Porta - Finestra"
-    Private Sub cmbAllineaSerramento_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cmbAllineaSerramento_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbAllineaSerramento.SelectedIndexChanged
         Me.txtDeltaFinestra.Visible = (Me.cmbAllineaSerramento.SelectedIndex = 0)
     End Sub
 #End Region

@@ -211,7 +211,7 @@ Public Class frmSACE_ER_2016
         txtAltro_Traspa.Visible = cmbChiusureTrasparenti.SelectedIndex = 0
 
     End Sub
-    Private Sub cmbSistemaDistribuzione_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbSistemaDistribuzione_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSistemaDistribuzione.SelectedIndexChanged
         pModificato = True
     End Sub
 

@@ -117,10 +117,10 @@ Public Class frmSopralluoghi
     End Sub
 
 
-    Private Sub txtNote_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtNote_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNote.GotFocus
         Me.AcceptButton = Nothing
     End Sub
-    Private Sub txtNote_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtNote_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNote.LostFocus
         Me.AcceptButton = OK_Button
     End Sub
 

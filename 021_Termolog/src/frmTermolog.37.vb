@@ -425,7 +425,7 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_AGGETTOH)
     End Sub
 
-    Private Sub btnInvolucro_AggettoI_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnInvolucro_AggettoI_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_AggettoI.Click
         CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_AGGETTOINCLINATO)
     End Sub
 

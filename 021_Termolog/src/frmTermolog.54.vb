@@ -533,7 +533,7 @@ Partial Public Class frmTermolog
     ''' Runs on a worker thread. Any failure, including a missing dictionary key or a network error,
     ''' is skipped, and the button Tag keeps its previous value.
     ''' </summary>
-    Private Sub BackgroundWorker2_DoWork(sender As Object, e As DoWorkEventArgs)
+    Private Sub BackgroundWorker2_DoWork(sender As Object, e As DoWorkEventArgs) Handles BackgroundWorker2.DoWork
         On Error Resume Next
 
         ' se connesso verso internet e abilitato al self-service

@@ -27,7 +27,7 @@ Partial Public Class frmTermolog
     ''' second button mirrors the first, so it must be set after it. TimerTicketRapidi is restarted
     ''' only here, after the worker finishes.
     ''' </summary>
-    Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
         'leggo le relazioni in sospeso del cliente
         On Error Resume Next
 
@@ -553,7 +553,7 @@ Partial Public Class frmTermolog
     ''' up and tick 6 saves, about 6 minutes with the 60 s interval. While the temporary inhibit
     ''' flag is set, ticks are skipped without counting.
     ''' </summary>
-    Private Sub TimerAutoSave_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerAutoSave_Tick(sender As Object, e As EventArgs) Handles TimerAutoSave.Tick
         On Error Resume Next
 
         If pInterrompiAutosaveTemporaneamente Then Exit Sub

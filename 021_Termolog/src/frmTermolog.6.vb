@@ -106,7 +106,7 @@ Partial Public Class frmTermolog
 
 #Region "BACKGROUND WORKERS"
 
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Each step runs even if an earlier one fails, and e.Error stays empty, so
         ' RunWorkerCompleted cannot tell that a step failed.
         On Error Resume Next
@@ -120,7 +120,7 @@ Partial Public Class frmTermolog
 
     End Sub
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         On Error Resume Next
 
         Strumenti.Abilitazione.TestaSuperMode(Nothing)
@@ -128,7 +128,7 @@ Partial Public Class frmTermolog
         ctrUltimiFiles.Aggiorna2(recentDocsItemPane, recentPlacesItemsPanel, True, ".relx;.cerx;.bonx")
     End Sub
 
-    Private Sub BackgroundWorker3_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker3_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
 
         ' apre il motore CENED - FEM
         On Error Resume Next

@@ -169,9 +169,9 @@ Partial Public Class frmTermolog
     ''' RunWorkerAsync is called from it. Calling RunWorkerAsync while IsBusy is True throws
     ''' InvalidOperationException, so a second start must check IsBusy first.
     ''' </summary>
-    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
-    Friend WithEvents BackgroundWorker3 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker1 As New System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorker3 As New System.ComponentModel.BackgroundWorker
     ''' <summary>
     ''' A single BackgroundWorker runs only one job at a time, so this worker is separate from the
     ''' three above; its work can overlap theirs. Any state it shares with them needs its own

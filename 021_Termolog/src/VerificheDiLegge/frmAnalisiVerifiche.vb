@@ -986,7 +986,7 @@ Namespace VerificheDiLegge
 
         End Function
 
-        Private Sub btnAvanti_Click(sender As System.Object, e As System.EventArgs)
+        Private Sub btnAvanti_Click(sender As System.Object, e As System.EventArgs) Handles btnAvanti.Click
             On Error Resume Next
             Me.DialogResult = DialogResult.OK
             Me.Close()
