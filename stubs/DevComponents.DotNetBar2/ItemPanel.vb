@@ -1,4 +1,4 @@
-' Stand-in for DevComponents.DotNetBar.ItemPanel: a panel that shows its items (buttons as image buttons) in rows.
+' Stand-in for DevComponents.DotNetBar.ItemPanel: a panel that shows its items (buttons as image buttons, a markup text as its words) in rows.
 Namespace DevComponents.DotNetBar
     Public Class ItemPanel
         Inherits System.Windows.Forms.FlowLayoutPanel
@@ -67,6 +67,14 @@ Namespace DevComponents.DotNetBar
                 Next
                 Return riga
             End If
+            ' a dock container (the main window's recent files: a file's button) its sub-items side by side
+            If TypeOf item Is ItemDockContainer Then
+                Dim fila As New System.Windows.Forms.FlowLayoutPanel With {.AutoSize = True}
+                For Each s As BaseItem In item.SubItems
+                    fila.Controls.Add(ItemControl(s))
+                Next
+                Return fila
+            End If
             Dim b As New System.Windows.Forms.Button With {.Text = Caption(item), .Visible = item.Visible, .Margin = New System.Windows.Forms.Padding(ItemSpacing)}
             Dim bi = TryCast(item, ButtonItem)
             If bi IsNot Nothing AndAlso bi.Image IsNot Nothing Then b.Image = bi.Image : b.Size = bi.Image.Size + New System.Drawing.Size(8, 8)
@@ -79,11 +87,13 @@ Namespace DevComponents.DotNetBar
             Return b
         End Function
 
-        ' A tile is captioned by its title where it has no text.
+        ' A tile is captioned by its title where it has no text; a markup text by its words (tags left out, <br/> a new line).
         Private Shared Function Caption(item As BaseItem) As String
             Dim tile = TryCast(item, Metro.MetroTileItem)
             If String.IsNullOrEmpty(item.Text) AndAlso tile IsNot Nothing Then Return tile.TitleText
-            Return item.Text
+            If item.Text Is Nothing OrElse Not item.Text.Contains("<") Then Return item.Text
+            Dim testo = System.Text.RegularExpressions.Regex.Replace(item.Text, "<br\s*/?>", vbLf, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Return System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Replace(testo, "<[^>]+>", ""))
         End Function
 
         ' The designer fills a container after adding it and the window gives the tiles their titles later: the panel shows
