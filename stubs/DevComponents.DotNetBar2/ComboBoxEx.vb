@@ -67,10 +67,11 @@ Namespace DevComponents.DotNetBar.Controls
             Invalidate()
         End Sub
 
-        ' Owner-drawn like the original: each item is drawn as its text.
+        ' Owner-drawn like the original: each item is drawn as its text, on one line (Mono's TextRenderer wraps a text
+        ' without SingleLine, so a long item showed two clipped half-lines in the box).
         Protected Overrides Sub OnDrawItem(e As System.Windows.Forms.DrawItemEventArgs)
             e.DrawBackground()
-            If e.Index >= 0 Then System.Windows.Forms.TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, System.Windows.Forms.TextFormatFlags.VerticalCenter)
+            If e.Index >= 0 Then System.Windows.Forms.TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, System.Windows.Forms.TextFormatFlags.VerticalCenter Or System.Windows.Forms.TextFormatFlags.SingleLine)
             MyBase.OnDrawItem(e)
         End Sub
         Public Property MultiColumnDisplayControl As AdvTree.AdvTree
