@@ -404,7 +404,7 @@ Partial Public Class frmTermolog
         CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_INSERT_PILASTRO)
     End Sub
 
-    Private Sub btnDisegnaColonnina_click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnDisegnaColonnina_click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInvolucro_Disegna_Altro_Colonnina.Click
         CtrDispersioni1.Ig1.Modo_Cambia(IG.IG.E_MODO.E_COLONNINA)
 
     End Sub
