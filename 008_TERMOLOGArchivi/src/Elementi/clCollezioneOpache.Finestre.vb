@@ -7,7 +7,7 @@ Namespace Elementi
     Partial Public Class clCollezioneOpache
 
         ''' <summary>
-        ''' The names of the archive's glass structures (the type SetTipo stores for Opaca.E_TIPO.VETRO), in
+        ''' The names of the archive's glass structures (the type the glazing wizard and CreaVetro store, Opaca.TIPO_DB_VETRO), in
         ''' name order; an empty list when the archive cannot be read.
         ''' </summary>
         Public Shared Function GetElementiTrasparenti(ByVal nomeDB As String) As List(Of String)
@@ -17,7 +17,7 @@ Namespace Elementi
             Try
                 Using cmd As SqlCeCommand = cn.CreateCommand()
                     cmd.CommandText = "SELECT descrizione FROM Struttura WHERE tipo=@tipo ORDER BY descrizione"
-                    cmd.Parameters.AddWithValue("@tipo", Opaca.TIPO_FRM_VETRO)
+                    cmd.Parameters.AddWithValue("@tipo", Opaca.TIPO_DB_VETRO)
                     Using rs = cmd.ExecuteReader()
                         Do While rs.Read()
                             If Not IsDBNull(rs(0)) Then ris.Add(rs(0).ToString)
