@@ -152,7 +152,8 @@ Partial Class P04
         Me.butSelezionaVasoChiuso.ColorTable = CType(8, DevComponents.DotNetBar.eButtonColor)
         Me.butSelezionaVasoChiuso.Location = New System.Drawing.Point(537, 448)
         Me.butSelezionaVasoChiuso.Name = "butSelezionaVasoChiuso"
-        Me.butSelezionaVasoChiuso.Size = New System.Drawing.Size(21, 21)
+        Me.butSelezionaVasoChiuso.Size = New System.Drawing.Size(110, 23)
+        Me.butSelezionaVasoChiuso.Text = "Seleziona vaso"
         Me.butSelezionaVasoChiuso.Style = CType(9, DevComponents.DotNetBar.eDotNetBarStyle)
         Me.butSelezionaVasoChiuso.TabIndex = 46
         '
