@@ -25,6 +25,8 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         Public Sub New()
             CutPaste = New GridCutPaste(Me)
+            AddHandler HideRows.Cambiato, Sub() RaiseEvent Changed(Me, EventArgs.Empty)
+            AddHandler HideCols.Cambiato, Sub() RaiseEvent Changed(Me, EventArgs.Empty)
         End Sub
 
         Public Sub ResetCoveredRanges()

@@ -1,14 +1,15 @@
-' Stand-in for Syncfusion.Windows.Forms.Grid.GridRowColHiddenCollection: which rows or columns are hidden.
+' Stand-in for Syncfusion.Windows.Forms.Grid.GridRowColHiddenCollection: which rows or columns are hidden; a change is shown by the grid at once.
 Namespace Syncfusion.Windows.Forms.Grid
     Public Class GridRowColHiddenCollection
         Private ReadOnly hidden As New HashSet(Of Integer)
+        Friend Event Cambiato As EventHandler
 
         Default Public Property Item(index As Integer) As Boolean
             Get
                 Return hidden.Contains(index)
             End Get
             Set(value As Boolean)
-                If value Then hidden.Add(index) Else hidden.Remove(index)
+                If If(value, hidden.Add(index), hidden.Remove(index)) Then RaiseEvent Cambiato(Me, EventArgs.Empty)
             End Set
         End Property
 

@@ -443,52 +443,41 @@ Public Class ctrContabilizzazione_Edificio
         bHideC = Not Condominio.Contabilizzazione.DatiGenerali.ServizioC
         bHideV = Not Condominio.Contabilizzazione.DatiGenerali.ServizioV
 
-        ' For each service, MILLESIMI_FABBISOGNO shows the energy column (2 to 5) and MILLESIMI_NOTI
-        ' shows the matching millesimi column four places to the right (6 to 9). MILLESIMI_POTENZA
-        ' hides both. A service switched off at condominium level stays hidden in either case.
+        ' For each service, MILLESIMI_FABBISOGNO shows the energy column (2 to 5); the other criteria
+        ' (known thousandths, or thousandths from the terminals' power or the flow) show the matching
+        ' millesimi column four places to the right (6 to 9). A service switched off at condominium
+        ' level stays hidden in either case.
         Select Case Condominio.Contabilizzazione.DatiGenerali.Criterio_ServizioH
             Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                 gridMIll.HideCols(2) = bHideH
                 gridMIll.HideCols(6) = True
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
+            Case Else
                 gridMIll.HideCols(2) = True
                 gridMIll.HideCols(6) = bHideH
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA
-                gridMIll.HideCols(2) = True
-                gridMIll.HideCols(6) = True
         End Select
         Select Case Condominio.Contabilizzazione.DatiGenerali.Criterio_ServizioW
             Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                 gridMIll.HideCols(3) = bHideW
                 gridMIll.HideCols(7) = True
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
+            Case Else
                 gridMIll.HideCols(3) = True
                 gridMIll.HideCols(7) = bHideW
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA
-                gridMIll.HideCols(3) = True
-                gridMIll.HideCols(7) = True
         End Select
         Select Case Condominio.Contabilizzazione.DatiGenerali.Criterio_ServizioC
             Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                 gridMIll.HideCols(4) = bHideC
                 gridMIll.HideCols(8) = True
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
+            Case Else
                 gridMIll.HideCols(4) = True
                 gridMIll.HideCols(8) = bHideC
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA
-                gridMIll.HideCols(4) = True
-                gridMIll.HideCols(8) = True
         End Select
         Select Case Condominio.Contabilizzazione.DatiGenerali.Criterio_ServizioV
             Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_FABBISOGNO
                 gridMIll.HideCols(5) = bHideV
                 gridMIll.HideCols(9) = True
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_NOTI
+            Case Else
                 gridMIll.HideCols(5) = True
                 gridMIll.HideCols(9) = bHideV
-            Case RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA
-                gridMIll.HideCols(5) = True
-                gridMIll.HideCols(9) = True
         End Select
 
         ' Energy values use two decimals, millesimi use three.
