@@ -221,9 +221,10 @@ Namespace TERMOLOG.IG
 
             GroupBarDestra.SelectedItem = 0
             SplitContainerMain.SplitterWidth = 4
-            ' The side panel gets 450 px when Programma.isLogical is set and 300 px otherwise. For
-            ' example, a 1400 px container puts the splitter at 950 or 1100.
-            SplitContainerMain.SplitterDistance = SplitContainerMain.Width - IIf(Programma.isLogical, 450, 300)
+            ' The side panel gets 450 px when Programma.isLogical is set and 440 px otherwise (its panels' layouts, 376 px
+            ' wide, drawn scaled by their font, plus the section's scroll bar). For example, a 1400 px container puts the
+            ' splitter at 950 or 960.
+            SplitContainerMain.SplitterDistance = SplitContainerMain.Width - IIf(Programma.isLogical, 450, 440)
 
 
             SplitContainerMain.Panel2.Controls.Add(GroupBarDestra)
