@@ -152,8 +152,12 @@ Namespace Syncfusion.Windows.Forms.Tools
             MyBase.OnControlAdded(e)
             ' The first page becomes the selected one without a SelectedIndexChanged.
             If _selectedIndex < 0 Then _selectedIndex = 0
-            ' the page takes the page area at once, also while the layout is suspended (as a designer adds the pages)
-            e.Control.Bounds = DisplayRectangle
+            PerformLayout()
+        End Sub
+
+        ' The pages take the page area when the control is made, also when a designer added them while the layout was suspended.
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
             PerformLayout()
         End Sub
 
