@@ -155,6 +155,12 @@ Namespace Syncfusion.Windows.Forms.Tools
             PerformLayout()
         End Sub
 
+        ' The pages take the page area when the control is made, also when a designer added them while the layout was suspended.
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            PerformLayout()
+        End Sub
+
         Protected Overrides Sub OnLayout(e As System.Windows.Forms.LayoutEventArgs)
             For i As Integer = 0 To Controls.Count - 1
                 Controls(i).Bounds = DisplayRectangle
