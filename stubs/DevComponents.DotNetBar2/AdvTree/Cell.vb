@@ -4,7 +4,16 @@ Namespace DevComponents.AdvTree
         Public Property Text As String
         Public Property StyleNormal As DotNetBar.ElementStyle
         Public Property HostedItem As DotNetBar.BaseItem
+        ' The first cell's check is its node's check (the node's check box), as in AdvTree; the other cells keep their own.
+        Private _checked As Boolean
         Public Property Checked As Boolean
+            Get
+                Return If(Parent IsNot Nothing AndAlso Parent.Cells.IndexOf(Me) = 0, Parent.Checked, _checked)
+            End Get
+            Set(value As Boolean)
+                If Parent IsNot Nothing AndAlso Parent.Cells.IndexOf(Me) = 0 Then Parent.Checked = value Else _checked = value
+            End Set
+        End Property
         Public Property Tooltip As String
         Public Property ShowToolTips As Boolean = True
         Public Property Tag As Object
