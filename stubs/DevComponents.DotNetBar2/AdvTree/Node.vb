@@ -75,7 +75,7 @@ Namespace DevComponents.AdvTree
         Friend Contenitore As NodeCollection
         Private _nascosto As Boolean
 
-        ' A tree shows check boxes once one of its nodes asks for one.
+        ' A tree shows check boxes once one of its nodes asks for one (in the tree, or added to it asking: NodeCollection.Add).
         Public Property CheckBoxVisible As Boolean
             Get
                 Return _checkBoxVisible

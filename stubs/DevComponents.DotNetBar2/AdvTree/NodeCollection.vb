@@ -60,6 +60,7 @@ Namespace DevComponents.AdvTree
             _inner.Add(n)
             n.Contenitore = Me
             If n.Visible Then _shown.Add(n)
+            If n.CheckBoxVisible AndAlso n.TreeView IsNot Nothing Then n.TreeView.CheckBoxes = True
             Return _inner.Count - 1
         End Function
 
