@@ -92,4 +92,20 @@ Public Class Issue64Tests
         End Using
     End Sub
 
+    ' Strutture > Opzioni > Copia ticked: the archive tree's root "---" and the structures under it stay ticked (the tree's
+    ' AfterCheck reads the node's tick from its first cell).
+    <Fact> Sub Copia_spunta_l_archivio_e_la_spunta_resta()
+        Dim f = NuovoProgetto()
+        Campo(f, "newTabStrutture").RaiseClick()
+        Dim archivio = CType(Campo(Campo(f, "SelezioneStrutture"), "trvStruA"), DevComponents.AdvTree.AdvTree)
+        Dim fine = Date.Now.AddSeconds(30)
+        Do While archivio.FindNodeByText("Parete in mattoni pieni isolata") Is Nothing AndAlso Date.Now < fine
+            Application.DoEvents() ' the archive tree is filled when its background loads end
+        Loop
+        CType(Campo(f, "chkStrutture_Copia"), DevComponents.DotNetBar.CheckBoxItem).Checked = True
+
+        Assert.True(archivio.FindNodeByName("---").Checked)
+        Assert.True(archivio.FindNodeByText("Parete in mattoni pieni isolata").Checked)
+    End Sub
+
 End Class
