@@ -9,21 +9,21 @@ Partial Public Class cl11300_2017
         Dim istanzaINVOLUCRO_MIG As clSalvataggio_Involucro_2013 = Nothing
         Dim istanzaINVOLUCRO_STD As clSalvataggio_Involucro_2013 = Nothing
         Dim istanzaINVOLUCRO_TAIL As clSalvataggio_Involucro_2013 = Nothing
-        ' The three envelope results are loaded only for global consumption. In every other case
-        ' they stay Nothing and are never used.
-        If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.CONSUMI_GLOBALI Then
-            istanzaINVOLUCRO_MIG = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.CONSUMI_GLOBALI, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        ' The three envelope results are loaded only on the project reference-building pass, which
+        ' runs after the existing-state pass. In every other case they stay Nothing and are never used.
+        If CosaCalcolo = Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO Then
+            istanzaINVOLUCRO_MIG = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             istanzaINVOLUCRO_MIG.CaricaDaXML()
 
-            istanzaINVOLUCRO_STD = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            istanzaINVOLUCRO_STD = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             istanzaINVOLUCRO_STD.CaricaDaXML()
 
-            istanzaINVOLUCRO_TAIL = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.INVOLUCRO, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_CERTIFICAZIONE, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+            istanzaINVOLUCRO_TAIL = New clSalvataggio_Involucro_2013(Archivi.ClGlobal.E_QUANTO_CALCOLO.Tutto, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, Archivi.ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, Edificio, progettoCorrente, folderTemp, strUNI11300, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
             istanzaINVOLUCRO_TAIL.CaricaDaXML()
         End If
 
         Select Case CosaCalcolo
-            Case Archivi.ClGlobal.E_COSA_CALCOLO.CONSUMI_GLOBALI
+            Case Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO
                 If Edificio.CENTRALIZZATO_Riscaldamento Then
                     ' Centralised heating evaluates the limit values once for the whole building,
                     ' with an empty name. Otherwise each unit is evaluated under its own GUID and

@@ -34,12 +34,12 @@ Partial Public Class cl11300_2017
         AggiornaStato(My.Resources.Calcolo_valori_relativi_ai_lim0)
 
         Dim logDebug As New Text.StringBuilder
-        Dim outInput As TERMOLOG.Archivi.clCertificazione_OUTPUT = New Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, ClGlobal.E_COSA_CALCOLO.SOLO_ED_RIFERIMENTO, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        Dim outInput As TERMOLOG.Archivi.clCertificazione_OUTPUT = New Archivi.clCertificazione_OUTPUT("", folderTemp, GUID_Certificazione, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         outInput.CaricaDaXML()
 
-        ' Reads the design-only output for the same certification GUID. The two municipal flags
-        ' are forced off here, while the reference-only load above passes them through.
-        Dim outEffettivo As TERMOLOG.Archivi.clCertificazione_OUTPUT = New Archivi.clCertificazione_OUTPUT("", folderTemp, outInput.GUID_Certificazione, False, False, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, ClGlobal.E_COSA_CALCOLO.SOLO_ED_PROGETTO, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+        ' Reads the project reference building's output for the same certification GUID; the limits
+        ' go into the existing-state output above. The two municipal flags are forced off here.
+        Dim outEffettivo As TERMOLOG.Archivi.clCertificazione_OUTPUT = New Archivi.clCertificazione_OUTPUT("", folderTemp, outInput.GUID_Certificazione, False, False, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
         outEffettivo.CaricaDaXML()
 
         If Edificio.CENTRALIZZATO_Riscaldamento Then
@@ -199,7 +199,7 @@ Partial Public Class cl11300_2017
 
             For Each UI In Edificio.UnitàImmobiliari
 
-                Dim outUnicoUI As New Archivi.clCertificazione_OUTPUT("", folderTemp, UI.GUID, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, Archivi.ClGlobal.E_COSA_CALCOLO.SOLO_ED_RIFERIMENTO, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
+                Dim outUnicoUI As New Archivi.clCertificazione_OUTPUT("", folderTemp, UI.GUID, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, Archivi.ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, StoCalcolando_DIAGNOSI_tailoredNormalizzato)
                 outUnicoUI.CaricaDaXML()
 
                 ' The unit's share of the certification's net floor area. For example, 80 m² / 400
