@@ -66,6 +66,8 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Return _rowCount
             End Get
             Set(value As Integer)
+                ' Rows cut off take their covered ranges with them, as in the real grid.
+                CoveredRanges.Ranges.RemoveAll(Function(g) g.RangeType = GridRangeInfoType.Cells AndAlso g.Top > value)
                 _rowCount = value
                 RaiseEvent Changed(Me, EventArgs.Empty)
             End Set
