@@ -145,6 +145,8 @@ Public Class clGriglia_BACS
 
         Grid.Item(nRiga, E_COLONNA.CONTROLLO).CellType = "PictureBox"
         Dim img As Image = Strumenti.Immagini.CaricaImmagine(percorsoTemp)
+        ' Without the picture in the program's Immagini folder the row stays empty (its height and Dispose met Nothing).
+        If img Is Nothing Then Exit Sub
         Dim pbStyle As New PictureBoxStyleProperties(Grid.Item(nRiga, E_COLONNA.CONTROLLO))
         pbStyle.Image = img
         pbStyle.SizeMode = PictureBoxSizeMode.CenterImage
