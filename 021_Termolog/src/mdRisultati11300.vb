@@ -295,10 +295,11 @@ Module mdRisultati11300
     End Sub
 
     ''' <summary>
-    ''' Copies the reference envelope's XML onto the effective file name, built from the same
-    ''' arguments except the envelope mode: a building without ventilation plant computes only the
-    ''' reference envelope, and the effective one is the same. If the source file is missing, nothing
-    ''' is copied and any existing effective file stays as it was. An existing destination is overwritten.
+    ''' Copies the effective envelope's XML onto the reference file name, built from the same
+    ''' arguments except the envelope mode, or the reference one onto the effective one where that is
+    ''' the one written last (the plant calculation computes only the reference envelope of a building
+    ''' without ventilation plant, the hourly engine only the effective one). If the source file is
+    ''' missing, nothing is copied. An existing destination is overwritten.
     ''' </summary>
     Public Sub CopiaInvolucro_EffettivoRiferimento(ByVal CosaCalcolo As E_COSA_CALCOLO, ByVal QuantoCalcolo As E_QUANTO_CALCOLO, ByVal GUID As String, ByVal StoCalcolandoConComuneTORINO As Boolean, ByVal StoCalcolandoConComuneTRENTO As Boolean, ByVal StoCalcolandoScenarioMigliorato As Boolean, ByVal StoCalcolandoDiagnosi As Boolean, ByVal GUID_SCENARIO As String, Optional tailored2 As Boolean = False)
 
@@ -307,8 +308,11 @@ Module mdRisultati11300
         Dim PathOriginale As String
         Dim PathDestinazione As String
 
-        PathOriginale = clSalvataggio_Involucro_2013.RecuperaNomeXML(QuantoCalcolo, CosaCalcolo, E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, folderTemp, GUID, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, GUID_SCENARIO, tailored2)
-        PathDestinazione = clSalvataggio_Involucro_2013.RecuperaNomeXML(QuantoCalcolo, CosaCalcolo, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, folderTemp, GUID, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, GUID_SCENARIO, tailored2)
+        PathOriginale = clSalvataggio_Involucro_2013.RecuperaNomeXML(QuantoCalcolo, CosaCalcolo, E_COME_CALCOLO_INVOLUCRO.EFFETTIVO, folderTemp, GUID, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, GUID_SCENARIO, tailored2)
+        PathDestinazione = clSalvataggio_Involucro_2013.RecuperaNomeXML(QuantoCalcolo, CosaCalcolo, E_COME_CALCOLO_INVOLUCRO.RIFERIMENTO, folderTemp, GUID, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, GUID_SCENARIO, tailored2)
+        If File.GetLastWriteTimeUtc(PathDestinazione) > File.GetLastWriteTimeUtc(PathOriginale) Then
+            Dim p As String = PathOriginale : PathOriginale = PathDestinazione : PathDestinazione = p
+        End If
 
         If File.Exists(PathOriginale) Then
             File.Copy(PathOriginale, PathDestinazione, True)
