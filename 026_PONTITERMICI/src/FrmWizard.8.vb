@@ -114,7 +114,7 @@ Partial Public Class frmWizard
             ' gives the single-layer sentence, and with Isolato False no insulation text is added.
             If ctrWizard_Isolamento1.Isolato And ctrWizard_Isolamento1.IsolatoAltro Then
                 str &= vbCrLf
-                idStruttura = ctrWizard_Isolamento1.idIsolante2
+                idStruttura = ctrWizard_Isolamento1.idIsolante1
                 str &= String.Format(My.Resources.Il_pilastro_è_isolato_con_uno_, DescrizioneMateriale(idStruttura), ctrWizard_Isolamento1.sIsolante1.ToString)
                 idStruttura = ctrWizard_Isolamento1.idIsolante2
                 str &= vbCrLf
@@ -144,7 +144,7 @@ Partial Public Class frmWizard
                         str &= My.Resources.una_fasciatura_completa
                 End Select
                 str &= My.Resources._di_0_dello_spessore_di_1_mm
-                idStruttura = ctrWizard_Isolamento1.idIsolante2
+                idStruttura = ctrWizard_Isolamento1.idIsolante1
                 ' String.Format runs over the whole text built so far, so the {0} and {1} of the
                 ' appended resource take the material description and thickness. The earlier
                 ' pillar sentence must hold no other braces; if Format throws, On Error Resume
@@ -193,7 +193,7 @@ Partial Public Class frmWizard
             End If
             If ctrWizard_Isolamento1.Isolato And ctrWizard_Isolamento1.IsolatoAltro Then
                 str &= vbCrLf & vbCrLf
-                idStruttura = ctrWizard_Isolamento1.idIsolante2
+                idStruttura = ctrWizard_Isolamento1.idIsolante1
                 str &= String.Format(My.Resources.Il_pilastro_è_isolato_con_uno_, DescrizioneMateriale(idStruttura), ctrWizard_Isolamento1.sIsolante1.ToString)
                 str &= vbCrLf
                 idStruttura = ctrWizard_Isolamento1.idIsolante2
@@ -208,7 +208,7 @@ Partial Public Class frmWizard
                 End Select
             ElseIf ctrWizard_Isolamento1.Isolato And Not ctrWizard_Isolamento1.IsolatoAltro Then
                 str &= vbCrLf & vbCrLf
-                idStruttura = ctrWizard_Isolamento1.idIsolante2
+                idStruttura = ctrWizard_Isolamento1.idIsolante1
                 str &= My.Resources.Il_pilastro_è_isolato_con
                 Select Case ctrWizard_Isolamento1.fasciaturaIsolante1
                     Case 0
