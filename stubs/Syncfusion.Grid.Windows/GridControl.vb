@@ -451,6 +451,9 @@ Namespace Syncfusion.Windows.Forms.Grid
                 ' the cell made active is the one moved to
                 RaiseEvent CurrentCellActivated(Me, EventArgs.Empty)
                 RaiseEvent CurrentCellMoved(Me, New GridCurrentCellMovedEventArgs(rowIndex + 1, columnIndex + 1))
+            ElseIf RowCount = 0 Then
+                ' no row left to hold it (the rows all gone): no current cell, as on a new grid
+                Model.CurrentCell.SetPositionNoActivate(0, 0)
             End If
             Return True
         End Function

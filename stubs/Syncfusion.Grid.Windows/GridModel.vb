@@ -138,13 +138,16 @@ Namespace Syncfusion.Windows.Forms.Grid
             _cells(Chiave(row, col)) = style
         End Sub
 
-        ' The cell at (row, col); a cell never set reads as empty and is kept once read.
+        ' The cell at (row, col); a cell never set reads as empty, a data cell as its column's value (ColStyles(col).CellValue),
+        ' and is kept once read.
         Default Public ReadOnly Property Item(row As Integer, col As Integer) As GridStyleInfo
             Get
                 Dim key As Long = Chiave(row, col)
                 Dim cell As GridStyleInfo = Nothing
                 If Not _cells.TryGetValue(key, cell) Then
                     cell = New GridStyleInfo
+                    Dim colonna As GridStyleInfo = Nothing
+                    If row > 0 AndAlso colStyleMap.TryGetValue(col, colonna) AndAlso colonna.Text <> "" Then cell.CellValue = colonna.CellValue
                     _cells(key) = cell
                 End If
                 cell.Modello = Me
