@@ -327,7 +327,7 @@ Namespace Comune
             txtTimezone.Value = comune.TimeZone
             txtComune.Text = comune.Nome
 
-            cmbRegione.SelectedValue = comune.IDRegione
+            cmbRegione.SelectedValue = CInt(comune.IDRegione)
             CaricaComboProvince(comune.IDRegione)
             cmbProvincia.SelectedValue = comune.IDProvincia
 
@@ -354,7 +354,7 @@ Namespace Comune
             txtTMax.Value = comune.TMax_Estiva_2013
             txtDeltaTMax.Value = comune.DeltaTMax_2013
             txtVelocitaVento.Value = comune.Velvento_2013
-            cmbDirezioneVento.SelectedValue = comune.DirVento_2013
+            cmbDirezioneVento.SelectedValue = CInt(comune.DirVento_2013)
             cmbZonaVento.SelectedIndex = comune.ZonaVento_2013
             cmbZonaClimatica.SelectedValue = comune.ZonaClimatica_INDICE
             txtGradiGiorno.Value = comune.GradiGiorno
