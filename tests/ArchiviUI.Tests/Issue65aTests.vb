@@ -6,7 +6,7 @@ Imports Xunit
 Public Class Issue65aTests
 
     ' The monthly grid lies whole in its panel (58 px showed its header alone), and the temperatures typed into it are
-    ' saved with the municipality and read back.
+    ' saved with the municipality and read back, with its region.
     <Fact>
     Public Sub MonthlyClimateTypedSavedAndReadBack()
         Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
@@ -47,5 +47,10 @@ Public Class Issue65aTests
         Dim riletto As New TERMOLOG.Archivi.Elementi.Comune
         riletto.RetrieveFromDbSqlCE(comune.ID, db)
         Assert.Equal(temperature, riletto.Temperatura_MediaMensile_2013)
+        ' reopened, the editor shows the stored region (an enum value found no row in Mono's combo)
+        Using f As New RensaTra.SearchAndEdit.FormEdit("Modifica comune", New ArchiviUI.Comune.UcEditComune, comune.ID)
+            f.Show()
+            Assert.Equal(4, CType(f.Controls.Find("cmbRegione", True)(0), ComboBox).SelectedValue)
+        End Using
     End Sub
 End Class
