@@ -242,7 +242,7 @@ Partial Public Class frm_Comune
 
     txtTimezone.Value = comune.TimeZone
     txtComune.Text = comune.Nome
-    cmbRegione.SelectedValue = comune.IDRegione
+    cmbRegione.SelectedValue = CInt(comune.IDRegione)
     ' The province list depends on the region, so it is loaded before the province is selected.
     CaricaComboProvince(comune.IDRegione)
     cmbProvincia.SelectedValue = comune.IDProvincia
@@ -270,7 +270,7 @@ Partial Public Class frm_Comune
     txtTMax.Value = comune.TMax_Estiva_2013
     txtDeltaTMax.Value = comune.DeltaTMax_2013
     txtVelocitaVento.Value = comune.Velvento_2013
-    cmbDirezioneVento.SelectedValue = comune.DirVento_2013
+    cmbDirezioneVento.SelectedValue = CInt(comune.DirVento_2013)
     cmbZonaVento.SelectedIndex = comune.ZonaVento_2013
     cmbZonaClimatica.SelectedValue = comune.ZonaClimatica_INDICE
     txtGradiGiorno.Value = comune.GradiGiorno
