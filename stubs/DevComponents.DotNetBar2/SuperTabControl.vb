@@ -14,6 +14,12 @@ Namespace DevComponents.DotNetBar
             AddHandler Tabs.Changed, Sub() ShowTabs()
         End Sub
 
+        ' The strip is docked before the panels (last in the z-order), so a panel docked Fill takes the room beside the strip, not the room it covers.
+        Protected Overrides Sub OnControlAdded(e As System.Windows.Forms.ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If e.Control IsNot strip Then strip.SendToBack()
+        End Sub
+
         ' One button per tab: a SuperTabItem brings its panel to the front, a CheckBoxItem is ticked or cleared, a ButtonItem
         ' runs its command.
         Private Sub ShowTabs()
