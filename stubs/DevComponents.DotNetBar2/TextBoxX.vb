@@ -51,7 +51,8 @@ Namespace DevComponents.DotNetBar.Controls
 
         ' The custom buttons stand in the box's frame at its right end, as in the real control: the text keeps clear of them
         ' (WM_NCCALCSIZE), each is drawn there with its image and its caption (its text, else its tooltip, in the place of the
-        ' image the stand-in has only blank) and a click on the first raises ButtonCustomClick, on the second ButtonCustom2Click.
+        ' image the stand-in has only blank; a button with an image is as wide as the image or the box is high, a caption
+        ' alone as wide as it needs) and a click on the first raises ButtonCustomClick, on the second ButtonCustom2Click.
         Private Function NewCustomButton(index As Integer) As InputButtonSettings
             Return New InputButtonSettings(Me, New System.Windows.Forms.Button With {.Visible = False})
         End Function
@@ -64,7 +65,7 @@ Namespace DevComponents.DotNetBar.Controls
                 If p Is Nothing OrElse Not p.Visible Then Continue For
                 Dim testo As String = Didascalia(p)
                 Dim larghezza As Integer = Math.Max(20, Height - 2 * bordo)
-                If testo <> "" Then larghezza = Math.Max(larghezza, System.Windows.Forms.TextRenderer.MeasureText(testo, FontPulsanti).Width + 6)
+                If p.Image IsNot Nothing Then larghezza = Math.Max(larghezza, p.Image.Width) Else If testo <> "" Then larghezza = Math.Max(larghezza, System.Windows.Forms.TextRenderer.MeasureText(testo, FontPulsanti).Width + 6)
                 larghezza = Math.Min(larghezza, Width \ 2)
                 destra -= larghezza
                 elenco.Add(New KeyValuePair(Of InputButtonSettings, System.Drawing.Rectangle)(p, New System.Drawing.Rectangle(destra, bordo, larghezza, Height - 2 * bordo)))
