@@ -96,10 +96,11 @@ Partial Public Class frm_FinestraNew
     ''' <summary>
     ''' Not tied to any control with Handles; add it with AddHandler to each control whose wheel
     ''' should be ignored. Windows Forms raises MouseWheel with HandledMouseEventArgs, so setting
-    ''' Handled stops the control's own wheel scrolling.
+    ''' Handled stops the control's own wheel scrolling (Mono passes a plain MouseEventArgs: left as it is).
     ''' </summary>
     Private Sub disabilitaMouseWheel_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        CType(e, Windows.Forms.HandledMouseEventArgs).Handled = True
+        Dim h = TryCast(e, Windows.Forms.HandledMouseEventArgs)
+        If h IsNot Nothing Then h.Handled = True
     End Sub
 
 
