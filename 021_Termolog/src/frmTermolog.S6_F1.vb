@@ -253,12 +253,13 @@ Partial Public Class frmTermolog
 
     ''' <summary>
     ''' The tabs follow the report: with none open only the general data can be reached; the law checks and the CAM tab
-    ''' show where the project allows them.
+    ''' show where the project allows them, the others (hidden by the designer) are shown.
     ''' </summary>
     Private Sub Generale_AbilitaDisabilitaAmbiente()
         On Error Resume Next
         Dim aperto As Boolean = IO_QualcosaAperto()
         For Each item As DevComponents.DotNetBar.BaseItem In RibbonControl1.Items
+            If TypeOf item Is DevComponents.DotNetBar.RibbonTabItem AndAlso item IsNot newTabVerifiche AndAlso item IsNot newTABCam Then item.Visible = True
             If TypeOf item Is DevComponents.DotNetBar.RibbonTabItem AndAlso item IsNot newTabRelazione Then
                 item.Enabled = aperto
             End If

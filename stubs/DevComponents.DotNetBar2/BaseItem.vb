@@ -9,9 +9,32 @@ Namespace DevComponents.DotNetBar
         Public Property Size As System.Drawing.Size
 
         Public Property Name As String
-        Public Property Text As String
         Public Property Tooltip As String
-        Public Property Visible As Boolean = True
+
+        ' the control that shows the item redraws it when its text or visibility is set later
+        Friend Event Cambiato As EventHandler
+        Private _text As String
+        Private _visible As Boolean = True
+
+        Public Property Text As String
+            Get
+                Return _text
+            End Get
+            Set(value As String)
+                _text = value
+                RaiseEvent Cambiato(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                RaiseEvent Cambiato(Me, EventArgs.Empty)
+            End Set
+        End Property
         Public Property Enabled As Boolean = True
         Public Property GlobalItem As Boolean
         Public Property Tag As Object

@@ -86,6 +86,7 @@ Namespace DevComponents.DotNetBar
         ' Builds one control per item: a button for a ButtonItem, a label for a LabelItem, the hosted control of a ControlContainerItem.
         Private Sub ShowItems()
             Controls.Clear()
+            mostrati.Clear()
             For Each i As BaseItem In Items
                 AddItem(i)
             Next
@@ -129,6 +130,20 @@ Namespace DevComponents.DotNetBar
             c.Visible = item.Visible
             c.Enabled = item.Enabled
             Controls.Add(c)
+            mostrati(item) = c
+            RemoveHandler item.Cambiato, AddressOf ItemCambiato
+            AddHandler item.Cambiato, AddressOf ItemCambiato
+        End Sub
+
+        ' the control shown for each item follows the item's text and visibility set later
+        Private ReadOnly mostrati As New Dictionary(Of BaseItem, System.Windows.Forms.Control)
+
+        Private Sub ItemCambiato(sender As Object, e As EventArgs)
+            Dim item = DirectCast(sender, BaseItem)
+            Dim c As System.Windows.Forms.Control = Nothing
+            If Not mostrati.TryGetValue(item, c) Then Return
+            c.Visible = item.Visible
+            If c.Tag Is item Then c.Text = If(TypeOf c Is System.Windows.Forms.Button, item.Didascalia(), item.Text)
         End Sub
     End Class
 End Namespace

@@ -58,10 +58,23 @@ Namespace DevComponents.DotNetBar
                 it.ContainerControl = Me
                 Dim b As New System.Windows.Forms.Button With {.Text = If(String.IsNullOrEmpty(it.Text), If(it.Didascalia(), it.Name), it.Text), .AutoSize = True, .Visible = it.Visible, .Tag = it}
                 AddHandler b.Click, Sub() it.RaiseClick()
+                RemoveHandler it.Cambiato, AddressOf ItemCambiato
+                AddHandler it.Cambiato, AddressOf ItemCambiato
                 strip.Controls.Add(b)
             Next
             Dim sel = SelectedRibbonTabItem
             If sel IsNot Nothing Then TabChecked(sel)
+        End Sub
+
+        ' an item's text or visibility set later shows on its button (a hidden tab leaves the strip)
+        Private Sub ItemCambiato(sender As Object, e As EventArgs)
+            Dim it = DirectCast(sender, BaseItem)
+            For Each b As System.Windows.Forms.Control In strip.Controls
+                If b.Tag Is it Then
+                    b.Text = If(String.IsNullOrEmpty(it.Text), If(it.Didascalia(), it.Name), it.Text)
+                    b.Visible = it.Visible
+                End If
+            Next
         End Sub
         ' named by part 007 (Antincendio)
         Public Sub SelectFirstVisibleRibbonTab()
