@@ -838,8 +838,8 @@ CREATE TABLE [ValvoleSicurezza] (
   [GUID] nvarchar(68), [Cloud] bit, [DataModifica] datetime, [Autore] int, [Percorso] nvarchar(255), [Visibile] bit, [Bloccato] bit, [Programma] tinyint
 );
 INSERT INTO [Produttore] ([IDProduttore],[RagioneSociale],[Visibile]) VALUES (1,'Produttore esempio',1);
-INSERT INTO [VasiEspansione] ([IDVaso],[IDProduttore],[Nome],[Modello],[Tipo],[CapacitaLT],[PressioneMaxBAR],[RaccordoPOLLICI],[PressionePrecaricaBAR],[TempMaxC],[TempMinC],[Visibile]) VALUES (1,1,'VE 80','VE 80',2,80,6,7,1.5,99,-10,1);
-INSERT INTO [ValvoleSicurezza] ([IDValvola],[IDProduttore],[Nome],[Modello],[EntrataPOLLICI],[EntrataMinMM],[UscitaPOLLICI],[UscitaMinMM],[PTaraturaBAR],[Sovrappressione],[PScaricoBAR],[KEfflusso],[PortataScaricoKGH],[PotenzialitaKW],[TempMaxC],[Visibile]) VALUES (1,1,'VS 3 bar','VS 3 bar',7,15,9,20,3,10,3.3,0.4,650,300,110,1);
+INSERT INTO [VasiEspansione] ([IDVaso],[IDProduttore],[Nome],[Modello],[Tipo],[CapacitaLT],[VolAcquaInitLT],[PressioneMaxBAR],[RaccordoPOLLICI],[RaccordoMaschio],[PesoKG],[PressionePrecaricaBAR],[TempMaxC],[TempMinC],[Visibile]) VALUES (1,1,'VE 80','VE 80',2,80,0,6,7,1,14,1.5,99,-10,1);
+INSERT INTO [ValvoleSicurezza] ([IDValvola],[IDProduttore],[Nome],[Modello],[EntrataPOLLICI],[EntrataMinMM],[UscitaPOLLICI],[UscitaMinMM],[PTaraturaBAR],[Sovrappressione],[PScaricoBAR],[Scarto],[PChiusuraBAR],[KEfflusso],[PortataScaricoKGH],[PotenzialitaKW],[TempMaxC],[Visibile]) VALUES (1,1,'VS 3 bar','VS 3 bar',7,15,9,20,3,10,3.3,20,2.4,0.4,650,300,110,1);
 
 -- Contacts: Anagrafica and its lookup tables, with the columns that 008's DAAnagrafica / clAnagrafica
 -- (GetCommandParameters and DataAccess.AddCommandParametersDefault, sizes as declared there), clCollezione_Anagrafica,
