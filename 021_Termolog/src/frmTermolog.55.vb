@@ -551,12 +551,12 @@ Partial Public Class frmTermolog
     ''' Each tick adds one to the counter until it reaches AutoSave_Minuti, and the save runs on the
     ''' tick after that. With AutoSave_Minuti = 5 and the counter starting at 0, ticks 1 to 5 count
     ''' up and tick 6 saves, about 6 minutes with the 60 s interval. While the temporary inhibit
-    ''' flag is set, ticks are skipped without counting.
+    ''' flag is set, ticks are skipped without counting. The demo version saves nothing, as its save (IO_PuòSalvare).
     ''' </summary>
     Private Sub TimerAutoSave_Tick(sender As Object, e As EventArgs) Handles TimerAutoSave.Tick
         On Error Resume Next
 
-        If pInterrompiAutosaveTemporaneamente Then Exit Sub
+        If pInterrompiAutosaveTemporaneamente OrElse Not IO_PuòSalvare(False) Then Exit Sub
 
         If pMinutiPerAutoSave < Programma.opzioniGenerali.legge10.AutoSave_Minuti Then
             pMinutiPerAutoSave += 1
