@@ -353,6 +353,8 @@ Namespace Syncfusion.Windows.Forms.Grid
             Model.CurrentCell.Grid = Me
             VirtualMode = True
             AllowUserToAddRows = False
+            ' a binding context of its own: the form's, made when a combo cell's list is first read, would rebind the grid and end the edit begun
+            BindingContext = New System.Windows.Forms.BindingContext
             AddHandler Model.Changed, Sub() ShowModel()
             AddHandler Model.TestoCambiato, Sub() If updating = 0 Then Invalidate()
         End Sub
@@ -444,6 +446,7 @@ Namespace Syncfusion.Windows.Forms.Grid
                 Dim m As New GridCurrentCellMovingEventArgs(rowIndex + 1, columnIndex + 1)
                 RaiseEvent CurrentCellMoving(Me, m)
                 If m.Cancel Then Return False
+                CellaCombo(rowIndex + 1, columnIndex + 1)
             End If
             If Not MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick) Then Return False
             If columnIndex >= 0 AndAlso rowIndex >= 0 Then
@@ -491,10 +494,11 @@ Namespace Syncfusion.Windows.Forms.Grid
 
         ' Keys typed in the cell's editor reach CurrentCellKeyPress; a combo editor opens its list, and closing it raises CurrentCellCloseDropDown.
         Protected Overrides Sub OnEditingControlShowing(e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+            Dim combo = TryCast(e.Control, System.Windows.Forms.ComboBox)
+            If combo IsNot Nothing Then RiempiCombo(combo, CurrentCellAddress.Y + 1, CurrentCellAddress.X + 1)
             MyBase.OnEditingControlShowing(e)
             RemoveHandler e.Control.KeyPress, AddressOf EditorKeyPress
             AddHandler e.Control.KeyPress, AddressOf EditorKeyPress
-            Dim combo = TryCast(e.Control, System.Windows.Forms.ComboBox)
             If combo IsNot Nothing Then
                 RemoveHandler combo.DropDownClosed, AddressOf EditorDropDownClosed
                 AddHandler combo.DropDownClosed, AddressOf EditorDropDownClosed

@@ -17,15 +17,15 @@ Namespace Syncfusion.Windows.Forms.Grid
             End Get
         End Property
 
-        ' The text in the editor while editing, else the cell's text.
+        ' The text in the editor (a text box, or a combo box's choice) while editing, else the cell's text.
         Public Property ControlText As String
             Get
-                Dim t = If(grid Is Nothing, Nothing, TryCast(grid.EditingControl, System.Windows.Forms.TextBox))
+                Dim t = If(grid Is Nothing, Nothing, grid.EditingControl)
                 If t IsNot Nothing Then Return t.Text
                 Return If(grid Is Nothing, "", grid.Model(cell.RowIndex, cell.ColIndex).Text)
             End Get
             Set(value As String)
-                Dim t = If(grid Is Nothing, Nothing, TryCast(grid.EditingControl, System.Windows.Forms.TextBox))
+                Dim t = If(grid Is Nothing, Nothing, grid.EditingControl)
                 If t IsNot Nothing Then t.Text = value Else If grid IsNot Nothing Then grid.Model(cell.RowIndex, cell.ColIndex).Text = value
             End Set
         End Property
