@@ -1490,9 +1490,7 @@ Public Class ClGlobal
             sInsert.Append(",")
             sCampiData.Append(",")
 
-            ' campoidNuovo was lowercased above but nomeCampo is compared exactly as the reader
-            ' returns it. Only a column whose name equals the lowercased value gets idNuovo.
-            If nomeCampo = campoidNuovo Then
+            If nomeCampo.ToLower = campoidNuovo Then
                 pmsC.Add("@_" & nomeCampo, idNuovo)
             Else
                 pmsC.Add("@_" & nomeCampo, rsA.Item(nomeCampo))
