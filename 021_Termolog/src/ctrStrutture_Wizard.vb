@@ -39,6 +39,9 @@ Public Class ctrStrutture_Wizard
     Private StruttureSelezionate As List(Of clWizardStrutture_Opaca)
     Private SerramentiSelezionati As List(Of clWizardStrutture_Serramento)
 
+    ' cassonetto associato ai serramenti che lo hanno, cercato o creato una volta per Genera
+    Private Cassonetto As Precalcolata
+
     ''' <summary>
     ''' Elementi scritti nell'archivio dall'ultima chiamata a Genera
     ''' </summary>
@@ -220,6 +223,7 @@ Public Class ctrStrutture_Wizard
         Me.Cursor = Cursors.WaitCursor
         listaOpache.Clear()
         listaFinestre.Clear()
+        Cassonetto = Nothing
 
         AccessoDB.ApriConnessioneShared(ClGlobal.File_DB, True)
 
@@ -252,6 +256,8 @@ Public Class ctrStrutture_Wizard
         nuovaOpaca.Materiali = struttura.GetStratiPerOpaca(AccessoDB.ConnShared)
         nuovaOpaca.Normalizza("WizardStrutture")
         nuovaOpaca.CalcolaU()
+        ' calcolata come copertura, si registra come parete orizzontale, come la salva frm_Progetta
+        If struttura.Tipo = Opaca.E_TIPO.COPERTURA Then nuovaOpaca.Tipo = Opaca.TIPO_FRM_DB_PARETE
 
         Dim id As Integer
         clCollezioneOpache.IniettaElementoLocale(nuovaOpaca, ClGlobal.File_DB, id, AccessoDB.ConnShared)
@@ -284,11 +290,15 @@ Public Class ctrStrutture_Wizard
         nuovaFinestra.primoCoeffTrasmSolare.indexTipoVetro = serramento.TipoVetro
         nuovaFinestra.TipoTapparella = serramento.TipoChiusura
         nuovaFinestra.SenzaTapparelle = (serramento.TipoChiusura = Finestra.E_TIPO_CHIUSURA.Nessuna)
+        nuovaFinestra.Permeabilita = 2
+        nuovaFinestra.Fshut = 0.6
         nuovaFinestra.boolNessunaSchermaturaMobile = Not serramento.Tende
 
         ' trasmittanze di telaio, vetro e serramento dai tipi scelti
         Dim gglN, uTelaio, uVetro As Double
         nuovaFinestra.Uw = clWizardStrutture_Serramento.CalcolaU(serramento.TipoTelaio, serramento.TipoVetro, Finestra.E_TIPO_CHIUSURA.Nessuna, gglN, uTelaio, uVetro)
+        nuovaFinestra.Calcola_DR()
+        nuovaFinestra.Calcola_UprimoW()
         nuovaFinestra.primoTelaio.Uf = uTelaio
         nuovaFinestra.primoVetro.Ug = uVetro
         nuovaFinestra.IndicatiDallUtenteValoriFinali = True
@@ -297,10 +307,69 @@ Public Class ctrStrutture_Wizard
         nuovaFinestra.Finestre_Associazioni = New List(Of Finestra.E_ASSOCIAZIONE)
         nuovaFinestra.Calcola_Geometria(True)
 
+        If serramento.Cassonetto Then
+            CaricaCassonetto(serramento.CassonettoIsolato, AccessoDB.ConnShared)
+            Dim rigaAss As Finestra.E_ASSOCIAZIONE
+            rigaAss.Tipo = Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata
+            rigaAss.Altezza = 30 / 100
+            rigaAss.Lunghezza = serramento.Larghezza / 100
+            rigaAss.IDStruttura = Cassonetto.Id
+            rigaAss.Descrizione = Cassonetto.Nome
+            rigaAss.Sopra = True
+            rigaAss.Posizione = 1
+            ' altezze in metri; quella del serramento è in centimetri
+            rigaAss.DeltaH = 0.3 + serramento.Altezza / 100
+            rigaAss.DeltaHBar = 0.15 + serramento.Altezza / 200
+            rigaAss.U = Cassonetto.U
+            nuovaFinestra.Finestre_Associazioni.Insert(0, rigaAss)
+        End If
+
         Dim id As Integer
         clCollezioneFinestre.IniettaElementoLocale(nuovaFinestra, ClGlobal.File_DB, id, AccessoDB.ConnShared)
         nuovaFinestra.Id = id
         listaFinestre.Add(nuovaFinestra)
+
+    End Sub
+
+    ''' <summary>
+    ''' Cassonetto precalcolato (U 1 se isolato, 6 se no): quello del progetto con la stessa U unica, o uno nuovo
+    ''' </summary>
+    Private Sub CaricaCassonetto(isolato As Boolean, cnn As System.Data.SqlServerCe.SqlCeConnection)
+
+        On Error Resume Next
+
+        If Cassonetto IsNot Nothing Then Exit Sub
+
+        Dim u As Double = IIf(isolato, 1, 6)
+
+        Dim precalcolate As New clCollezionePrecalcolate
+        precalcolate.RetrieveFromDBFast(ClGlobal.File_DB, Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO, cnn)
+        For Each item In precalcolate
+            If item.Uunica AndAlso (item.U = u) Then
+                Cassonetto = item
+                Exit Sub
+            End If
+        Next item
+
+        Cassonetto = New Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
+        Cassonetto.Normalizza(Strumenti.Abilitazione.CodiceClienteStrong)
+        Cassonetto.Nome = "Cassonetto" & IIf(isolato, " isolato", String.Empty)
+        Cassonetto.Spessore = 50
+        Cassonetto.U = u
+        Cassonetto.Yie = Cassonetto.U * 0.5
+        Cassonetto.Capacita = 1
+        Cassonetto.DisperdeVerso = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO)
+        Cassonetto.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
+        Cassonetto.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.CASSONETTO
+        Cassonetto.ValoreRicavatoDa = "UNITR 11552:2014"
+        Cassonetto.Note = String.Empty
+        Cassonetto.Uunica = True
+
+        Dim id As Integer = 0
+        Dim nome As String = String.Empty
+        clCollezionePrecalcolate.IniettaElementoLocale(Cassonetto, ClGlobal.File_DB, id, nome, cnn)
+        Cassonetto.Id = id
+        Cassonetto.Nome = nome
 
     End Sub
 

@@ -455,7 +455,7 @@ Partial Public Class frmTermolog
     End Sub
 
 
-    Private Sub Wizard_Strutture()
+    Private Sub Wizard_Strutture() Handles btnStrutture_Wizard.Click
 
         On Error Resume Next
 

@@ -358,21 +358,21 @@ Partial Public Class frmTermolog
     ''' Generation elements are deleted through the generation control. Service systems are deleted
     ''' by the fifth field (index 4): "H|a|b|c|7" passes "7".
     ''' </summary>
-    Private Sub ctrS2ISchema_Elimina(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctrS2ISchema_Elimina(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctrSISchema.Elimina
         On Error Resume Next
         Dim IDC As String = sender.ToString
         If IDC.StartsWith("C|") Then
             Controlli_Istanzia_CENTRALI()
-            TERMOLOG.Archivi.cl_CollezioneCentraleTermica.EliminaCentrale(IDC, Me.pEdificio, FolderTemp, progettoCorrente)
+            TERMOLOG.Archivi.cl_CollezioneCentraleTermica.EliminaCentrale(IDC.Substring(2), Me.pEdificio, FolderTemp, progettoCorrente)
         ElseIf IDC.StartsWith("P|") Then
             Controlli_Istanzia_CENTRALI()
             ' Photovoltaic and solar-thermal panels are deleted by first selecting them, then
             ' calling PannelloElimina on the selection.
-            CtrHOME_Centrali1.CtrLeZone1.Seleziona_Elemento(Me.pEdificio.SolariFotovoltaici.Find(IDC))
+            CtrHOME_Centrali1.CtrLeZone1.Seleziona_Elemento(Me.pEdificio.SolariFotovoltaici.Find(IDC.Substring(2)))
             CtrHOME_Centrali1.CtrLeZone1.PannelloElimina()
         ElseIf IDC.StartsWith("X|") Then
             Controlli_Istanzia_CENTRALI()
-            CtrHOME_Centrali1.CtrLeZone1.Seleziona_Elemento(Me.pEdificio.SolariTermici.Find(IDC))
+            CtrHOME_Centrali1.CtrLeZone1.Seleziona_Elemento(Me.pEdificio.SolariTermici.Find(IDC.Substring(2)))
             CtrHOME_Centrali1.CtrLeZone1.PannelloElimina()
         ElseIf IDC.StartsWith("H|") Then
             SI_Elimina(IDC.Split("|")(4), E_SINGOLO_SERVIZIO.H)
@@ -387,7 +387,7 @@ Partial Public Class frmTermolog
     ''' Switches to the tab holding the element and selects it there. Substring(2) drops the prefix,
     ''' so "P|12" looks up "12".
     ''' </summary>
-    Private Sub ctrS2ISchema_VaiA(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ctrS2ISchema_VaiA(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctrSISchema.VaiA
         On Error Resume Next
         Dim IDC As String = sender.ToString
         If IDC.StartsWith("C|") Then
@@ -412,7 +412,7 @@ Partial Public Class frmTermolog
         End If
     End Sub
 
-    Private Sub ctrSISchema_AggiungiCentrale()
+    Private Sub ctrSISchema_AggiungiCentrale() Handles ctrSISchema.AggiungiCentrale
         On Error Resume Next
 
         ' The dialog starts from the zones and units currently in the diagram.
