@@ -240,6 +240,7 @@ Public Class ctrStrutture_Wizard
         End If
 
         AccessoDB.ChiudiDBShared()
+        clDati.AggiornaStrutture(ClGlobal.folderTemp, ClGlobal.prog, Nothing)
         Me.Cursor = Cursors.Default
 
     End Sub

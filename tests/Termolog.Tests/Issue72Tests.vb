@@ -68,6 +68,8 @@ Public Class Issue72Tests
         Dim serramento As New Finestra(ClGlobal.File_DB, ClGlobal.prog, ClGlobal.folderTemp)
         serramento.RetrieveFromId(ClGlobal.File_DB, Assert.Single(finestre), Nothing)
         Dim riga = Assert.Single(serramento.Finestre_Associazioni)
+        ' issue 75: the project's structures held in memory already hold the new box, so the association carries its name
+        Assert.Equal("Cassonetto", riga.Descrizione)
         Assert.Equal(CInt(Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata), riga.Tipo)
         Assert.Equal(1.2, riga.Lunghezza, 6)
         Dim cassonetto As New Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
