@@ -122,7 +122,7 @@ Partial Public Class frmTermolog
     Private Function IO_PuòSalvare(ByVal avvisa As Boolean) As Boolean
         On Error Resume Next
         If pVersioneDEMO OrElse Programma.VersioneDEMO Then
-            If avvisa Then MsgBox(My.Resources.Attenzione, MsgBoxStyle.Information, "TERMOLOG")
+            If avvisa Then Programma.MessaggioDEMO("")
             Return False
         End If
         Return True

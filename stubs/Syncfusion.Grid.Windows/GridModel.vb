@@ -103,6 +103,18 @@ Namespace Syncfusion.Windows.Forms.Grid
             For Each kv In moved
                 _cells(kv.Key) = kv.Value
             Next
+            ' The covered ranges follow their rows: one below 'first' moves, one across dropped rows shrinks, one within them goes.
+            Dim coperti As List(Of GridRangeInfo) = CoveredRanges.Ranges.ToList()
+            CoveredRanges.Ranges.Clear()
+            For Each g In coperti
+                Dim alto As Integer = If(g.Top >= first, g.Top + shift, If(shift < 0 AndAlso g.Top >= first + shift, first + shift, g.Top))
+                Dim basso As Integer = If(g.Bottom >= first, g.Bottom + shift, If(shift < 0 AndAlso g.Bottom >= first + shift, first + shift - 1, g.Bottom))
+                If g.RangeType <> GridRangeInfoType.Cells OrElse (alto = g.Top AndAlso basso = g.Bottom) Then
+                    CoveredRanges.Ranges.Add(g)
+                ElseIf basso >= alto Then
+                    CoveredRanges.Ranges.Add(GridRangeInfo.Cells(alto, g.Left, basso, g.Right))
+                End If
+            Next
             RowCount = Math.Max(0, _rowCount + shift)
         End Sub
 

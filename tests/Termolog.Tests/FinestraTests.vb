@@ -188,6 +188,12 @@ Public Class FinestraTests
             Campo(d, "OK_Button").PerformClick()
             Esegui(tabella, "TabellaDispersioni_AggiungiModificaRiga", d, 0, True)
         End Using
+        ' Right after the insert the wall's row is no covered cell and the title row's range is on the title row.
+        Dim griglia = CType(Campo(tabella, "GridDispersioni"), Syncfusion.Windows.Forms.Grid.GridControl)
+        Dim titolo = Enumerable.Range(1, griglia.RowCount).Single(Function(i) griglia(i, 16).Text = "-1500")
+        Dim rigaParete = Enumerable.Range(1, griglia.RowCount).Single(Function(i) griglia(i, 5).Text = "S")
+        Assert.DoesNotContain(griglia.CoveredRanges.Ranges, Function(g) g.Top <= rigaParete AndAlso g.Bottom >= rigaParete)
+        Assert.Contains(griglia.CoveredRanges.Ranges, Function(g) g.Top = titolo AndAlso g.Bottom = titolo AndAlso g.Right = 12)
         tabella.TabellaDispersioni_Salva(False)
         Dim letta As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
         letta.readFromDB(Nothing, zona.id, True, True)
