@@ -760,14 +760,14 @@ Partial Public Class frmMain
                 If ilProgetto.RisultatiAnte.DurataH(Mese) > 0 Then
 
                     ' Only 0.9 of the gains offsets losses, and the result is floored at zero.
-                    ' With zero usable area, Energia becomes NaN or infinity.
+                    ' With zero usable area, Energia is zero.
                     .Qhnd(Mese) = .QtrH(Mese) + .QvH(Mese) - 0.9 * .Qapp(Mese)
                     If .Qhnd(Mese) < 0 Then
                         .Qhnd(Mese) = 0
                     End If
 
                     'energia unitaria
-                    .Energia(Mese) = .Qhnd(Mese) / Superficie_Utile
+                    .Energia(Mese) = If(Superficie_Utile > 0, .Qhnd(Mese) / Superficie_Utile, 0)
 
                 End If
 
@@ -908,7 +908,7 @@ Partial Public Class frmMain
                     End If
 
                     'energia unitaria
-                    .Energia(Mese) = .Qhnd(Mese) / Superficie_Utile
+                    .Energia(Mese) = If(Superficie_Utile > 0, .Qhnd(Mese) / Superficie_Utile, 0)
 
                 End If
 

@@ -480,7 +480,7 @@ namespace MotoreGreen
 
                     if (RisultatiAnte.Qhnd[i] < 0) RisultatiAnte.Qhnd[i] = 0.0;
 
-                    RisultatiAnte.Energia[i] = RisultatiAnte.Qhnd[i] / SuperficiUtili;
+                    if (SuperficiUtili > 0) RisultatiAnte.Energia[i] = RisultatiAnte.Qhnd[i] / SuperficiUtili;
                 }
                 if (RisultatiAnte.DurataW[i] > 0.0) RisultatiAnte.Qwnd[i] = clGlobal.clInput.ilProgetto.GetQwnd(i);
 
@@ -612,7 +612,7 @@ namespace MotoreGreen
 
                     if (RisultatiPost.Qhnd[i] < 0.0) RisultatiPost.Qhnd[i] = 0.0;        // solo per invernali
 
-                    RisultatiPost.Energia[i] = RisultatiPost.Qhnd[i] / SuperficiUtili;
+                    if (SuperficiUtili > 0) RisultatiPost.Energia[i] = RisultatiPost.Qhnd[i] / SuperficiUtili;
                 }
                 if (RisultatiAnte.DurataW[i] > 0.0) RisultatiPost.Qwnd[i] = clGlobal.clInput.ilProgetto.GetQwnd(i);
                 if (RisultatiAnte.DurataC[i] > 0.0)

@@ -47,4 +47,15 @@ public class MotoreGreenTests
         Assert.Null(clGlobal.clInput);
         Assert.False(c.Calcola());
     }
+
+    [Fact]
+    public void ZeroUsefulAreaLeavesEnergyPerAreaAtZero()
+    {
+        var c = new calcolo();
+        c.caricaDati(Input);
+        foreach (var l in clGlobal.clInput.localiInput) l.SUtile = 0;
+        Assert.True(c.Calcola());
+        Assert.Equal(0, clGlobal.clInput.ilProgetto.RisultatiAnte.Energia[0]);
+        Assert.Equal(0, clGlobal.clInput.ilProgetto.RisultatiPost.Energia[0]);
+    }
 }
