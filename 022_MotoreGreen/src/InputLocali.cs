@@ -26,8 +26,10 @@ namespace MotoreGreen
         public void salva(string nomeFile)
         {
             string lettura = Newtonsoft.Json.JsonConvert.SerializeObject(this);
-            if (System.IO.File.Exists(nomeFile)) System.IO.File.Delete(nomeFile);
-            System.IO.File.WriteAllText(nomeFile, lettura);
+            string nomeTmp = nomeFile + ".tmp";
+            System.IO.File.WriteAllText(nomeTmp, lettura);
+            if (System.IO.File.Exists(nomeFile)) System.IO.File.Replace(nomeTmp, nomeFile, null);
+            else System.IO.File.Move(nomeTmp, nomeFile);
 
         }
     }

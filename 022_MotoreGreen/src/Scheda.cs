@@ -826,11 +826,10 @@ namespace MotoreGreen
         {
             Sostenibilita_pVolACS = 0;
             p_vw = 0;
-            // With a floor area of zero the method returns before the monthly loop, so the monthly
-            // arrays keep the values from the previous call.
-            if (supUtile == 0)
-                return;
-            Calcola_Qhw_ACS_2014(supUtile);
+            // With a floor area of zero the demand stays at zero, so the monthly loop sets the
+            // monthly arrays to zero.
+            if (supUtile != 0)
+                Calcola_Qhw_ACS_2014(supUtile);
             Sostenibilita_pVolACS = p_vw;
             diffTeta = 30d;
             p_EtaW_er = 1d;
@@ -1120,11 +1119,14 @@ namespace MotoreGreen
         {
             string txtFile = JsonConvert.SerializeObject(this);
 
-            // The file is deleted and then written. If the write fails, the old file is already
-            // gone.
+            // The content is written to a temporary file first, which then takes the place of the
+            // old file. If the write fails, the old file is kept.
+            string nomeTmp = nomeFile + ".tmp";
+            System.IO.File.WriteAllText(nomeTmp, txtFile);
             if (System.IO.File.Exists(nomeFile))
-                System.IO.File.Delete(nomeFile);
-            System.IO.File.WriteAllText(nomeFile, txtFile);
+                System.IO.File.Replace(nomeTmp, nomeFile, null);
+            else
+                System.IO.File.Move(nomeTmp, nomeFile);
         }
     }
     public class clSostenibilita_Colonnina : System.ICloneable

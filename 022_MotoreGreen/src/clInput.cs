@@ -44,13 +44,15 @@ namespace MotoreGreen
 
         }
         /// <summary>
-        /// Deletes any existing file and then writes the whole object as JSON.
+        /// Writes the whole object as JSON to a temporary file, which then replaces any existing file.
         /// </summary>
         public void salva(string nomeFile)
         {
             string lettura = Newtonsoft.Json.JsonConvert.SerializeObject(this);
-            if (System.IO.File.Exists(nomeFile)) System.IO.File.Delete(nomeFile);
-            System.IO.File.WriteAllText(nomeFile, lettura);
+            string nomeTmp = nomeFile + ".tmp";
+            System.IO.File.WriteAllText(nomeTmp, lettura);
+            if (System.IO.File.Exists(nomeFile)) System.IO.File.Replace(nomeTmp, nomeFile, null);
+            else System.IO.File.Move(nomeTmp, nomeFile);
 
         }
 		/// <summary>

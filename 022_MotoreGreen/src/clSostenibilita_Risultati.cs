@@ -278,17 +278,19 @@ namespace MotoreGreen
         }
 
         /// <summary>
-        /// The JSON is built before the old file is deleted, so a serialization failure leaves the
-        /// previous file untouched.
+        /// The JSON is built and written to a temporary file first, which then takes the place of
+        /// the old file, so a failure leaves the previous file untouched.
         /// </summary>
         public void salva(string nomeFile)
         {
             string s = JsonConvert.SerializeObject(this);
+            string nomeTmp = nomeFile + ".tmp";
+            File.WriteAllText(nomeTmp, s);
             if (File.Exists(nomeFile))
             {
-                File.Delete(nomeFile);
+                File.Replace(nomeTmp, nomeFile, null);
             }
-            File.WriteAllText(nomeFile, s);
+            else File.Move(nomeTmp, nomeFile);
         }
     }
 }

@@ -58,4 +58,14 @@ public class MotoreGreenTests
         Assert.Equal(0, clGlobal.clInput.ilProgetto.RisultatiAnte.Energia[0]);
         Assert.Equal(0, clGlobal.clInput.ilProgetto.RisultatiPost.Energia[0]);
     }
+
+    [Fact]
+    public void HotWaterNeedFallsToZeroWithZeroArea()
+    {
+        var p = new clSostenibilita();
+        p.Calcola_ACS(100);
+        Assert.True(p.GetQwnd(0) > 0);
+        p.Calcola_ACS(0);
+        Assert.Equal(0, p.GetQwnd(0));
+    }
 }

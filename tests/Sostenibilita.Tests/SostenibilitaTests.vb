@@ -62,6 +62,15 @@ Public Class SostenibilitaTests
         Assert.Equal(0F, CSng(p.Sostenibilita_pVolACS))
     End Sub
 
+    ' calculation: with no area the monthly hot-water energy falls back to zero, not to the last project's value
+    <Fact>
+    Public Sub Calcolo_ACSSenzaSuperficieAzzeraIMesi()
+        Dim p As New ProgettoSostenibilita.clSostenibilita With {.Sostenibilita_Uso = 0}
+        p.Calcola_ACS(100)
+        p.Calcola_ACS(0)
+        Assert.Equal(0F, p.GetQwnd(0))
+    End Sub
+
     ' the splash window opens
     <Fact>
     Public Sub Splash_SiApre()

@@ -744,8 +744,8 @@ Namespace ProgettoSostenibilita
             Return p_Q_gn_w_out(nmese)
         End Function
         ''' <summary>
-        ''' Computes the monthly hot-water need from the useful floor area. Zero area resets the
-        ''' volume and returns before the monthly loop.
+        ''' Computes the monthly hot-water need from the useful floor area. Zero area leaves the
+        ''' volume at zero, so the monthly loop sets the monthly values to zero.
         ''' </summary>
         Public Sub Calcola_ACS(supUtile As Single)
             Dim i As Int16
@@ -753,8 +753,7 @@ Namespace ProgettoSostenibilita
             Sostenibilita_pVolACS = 0
             p_vw = 0
 
-            If (supUtile = 0) Then Exit Sub
-            Calcola_Qhw_ACS_2014(supUtile) 'Calcolo Qh,w da UNI 11300-2 000 (frazione VOLUME ACS / FABBISOGNO TERMICO UTILE ACS Qh,w)
+            If (supUtile <> 0) Then Calcola_Qhw_ACS_2014(supUtile) 'Calcolo Qh,w da UNI 11300-2 000 (frazione VOLUME ACS / FABBISOGNO TERMICO UTILE ACS Qh,w)
 
             Sostenibilita_pVolACS = p_vw
             diffTeta = 30

@@ -999,11 +999,8 @@ Namespace ProgettoPDC
 
         ' Inside this method and Calcola_Qhw_ACS_2014, supUtile is the parameter, not the SupUtile
         ' property (w29), because Visual Basic names are case-insensitive. When it is zero the
-        ' method exits with pVolACS at zero, but the monthly arrays keep the values from the
-        ' previous run.
-        If supUtile = 0 Then Exit Sub
-
-        Calcola_Qhw_ACS_2014(supUtile)
+        ' volume stays at zero, so the monthly loop sets the monthly arrays to zero.
+        If supUtile <> 0 Then Calcola_Qhw_ACS_2014(supUtile)
         pVolACS = p_vw
 
         diffTeta = 30
