@@ -262,7 +262,7 @@ namespace MotoreGreen
                         case 1: Q = 6.3; break;
                         case 2: Q = 8.1; break;
                         case 3: Q = 9.9; break;
-                        case 4: Q = 25.2; break;
+                        case 4: Q = 12.6; break;
                     }
                     break;
                 case 3:

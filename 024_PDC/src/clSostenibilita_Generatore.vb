@@ -328,7 +328,7 @@ Public Class clSostenibilita_Generatore
                     Case 3 'sabbia asciutta
                         R = Choose(TipoSonda + 1, 27.5, 11, 9.9, 8.8, 18, 23.5, 27.5)
                     Case 4 'calcare compatto
-                        R = Choose(TipoSonda + 1, 35, 14, 25.2, 11.2, 23, 30, 35)
+                        R = Choose(TipoSonda + 1, 35, 14, 12.6, 11.2, 23, 30, 35)
                 End Select
             Else
                 ' TipoSonda 7 maps to tp 1, the first value; 8 maps to the second. An index

@@ -68,4 +68,12 @@ public class MotoreGreenTests
         p.Calcola_ACS(0);
         Assert.Equal(0, p.GetQwnd(0));
     }
+
+    [Fact]
+    public void ProbeOnDryGroundYieldsNineTenthsOfTheSingleRing()
+    {
+        // TipoSonda 2 is 0.9 times TipoSonda 1 on every ground type: 0.9 x 14 on dry ground.
+        var g = new clSostenibilita_Generatore { TipoSonda = 2, Tipoterreno = 4 };
+        Assert.Equal(12.6, g.Qter, 6);
+    }
 }

@@ -71,6 +71,13 @@ Public Class SostenibilitaTests
         Assert.Equal(0F, p.GetQwnd(0))
     End Sub
 
+    ' geothermal probe: type 2 yields 0.9 times type 1 on every ground, so 0.9 * 14 on dry ground
+    <Fact>
+    Public Sub Sonda_ResaTerrenoAsciutto()
+        Dim g As New ProgettoSostenibilita.clSostenibilita_Generatore With {.TipoSonda = 2, .Tipoterreno = 4}
+        Assert.Equal(12.6, CDbl(g.Qter), 3)
+    End Sub
+
     ' the splash window opens
     <Fact>
     Public Sub Splash_SiApre()

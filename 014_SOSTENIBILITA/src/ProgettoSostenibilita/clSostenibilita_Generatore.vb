@@ -333,7 +333,7 @@ Public Class clSostenibilita_Generatore
                     Case 3 'Siccitoso (costante di scambio termico vol=1.120 watt/mK)
                         Return Choose((Me.TipoSonda + 1), 27.5, 11, 9.9, 8.8, 18, 23.5, 27.5)
                     Case 4 'Asciutto (costante di scambio termico vol=800 watt/mK)
-                        Return Choose((Me.TipoSonda + 1), 35, 14, 25.2, 11.2, 23, 30, 35)
+                        Return Choose((Me.TipoSonda + 1), 35, 14, 12.6, 11.2, 23, 30, 35)
                 End Select
             Else
                 Select Case Me.Tipoterreno
