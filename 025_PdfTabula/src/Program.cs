@@ -6,6 +6,8 @@ using System.Diagnostics;
 using System.Reflection;
 using System.Data;
 using System.Data.OleDb;
+using System.Text;
+using System.Collections.Generic;
 
 namespace PdfTabula
 {
@@ -40,9 +42,11 @@ namespace PdfTabula
             start.Arguments = "-Dfile.encoding=UTF-8 -jar tabula-1.0.2-jar-with-dependencies.jar -p " + pageText + ROIText + " -o \"" + csvFile + "\" \"" + inputFile + "\"";
 
 
-            Process proc = Process.Start(start);
-            // Blocks until the tool exits, so the CSV is complete before it is read.
-            proc.WaitForExit();
+            using (Process proc = Process.Start(start))
+            {
+                // Blocks until the tool exits, so the CSV is complete before it is read.
+                proc.WaitForExit();
+            }
 
             if (File.Exists(csvFile))
             {
@@ -66,7 +70,7 @@ namespace PdfTabula
                     // with a newline.
                     for(int i = 0; i < rowValues.Count() - 1; i++)
                     {
-                        string[] rowValue = rowValues[i].Split(',');
+                        string[] rowValue = DividiRigaCsv(rowValues[i]);
 
                         //   How Many column in the csv file
                         if (dt.Columns.Count < rowValue.Count())
@@ -107,6 +111,34 @@ namespace PdfTabula
             {
                 return nomeColonna;
             }
+        }
+
+        private static string[] DividiRigaCsv(string riga)
+        {
+            var valori = new List<string>();
+            var corrente = new StringBuilder();
+            bool traVirgolette = false;
+            for (int i = 0; i < riga.Length; i++)
+            {
+                char c = riga[i];
+                if (c == '"')
+                {
+                    if (traVirgolette && i + 1 < riga.Length && riga[i + 1] == '"')
+                    {
+                        corrente.Append('"');
+                        i++;
+                    }
+                    else traVirgolette = !traVirgolette;
+                }
+                else if (c == ',' && !traVirgolette)
+                {
+                    valori.Add(corrente.ToString());
+                    corrente.Clear();
+                }
+                else corrente.Append(c);
+            }
+            valori.Add(corrente.ToString());
+            return valori.ToArray();
         }
 
         private static bool esisteColonna(string nomeColonna, DataTable dtCsv)

@@ -85,4 +85,14 @@ public class PdfTabulaTests
         Assert.NotEqual("Totale", dt.Columns[2].ColumnName);
         Assert.Equal("3", dt.Rows[1][3]);
     }
+
+    [Fact]
+    public void QuotedFieldWithCommaStaysOneColumn()
+    {
+        string csv = Path.GetTempFileName();
+        File.WriteAllText(csv, "Struttura,U\nMuro esterno,\"0,35\"\n");
+        DataTable dt = PdfTabula.Program.ConvertCSVtoDataTable(csv);
+        Assert.Equal(2, dt.Columns.Count);
+        Assert.Equal("0,35", dt.Rows[1][1]);
+    }
 }
