@@ -225,16 +225,18 @@ Namespace EN_ISO_DIS_52016
                             schedule(i).year = defaultYear
 
 
-                            ' In this block the day and the hour both advance on every record.
-                            ' Example: d=7, h=24 gives (7,24), (1,1), (2,2). WriteXml stores only
-                            ' the first record's day and hour, so the loaded values follow this
-                            ' rule whatever was saved.
-                            defaultDay += 1
-                            If defaultDay = 8 Then
-                                defaultDay = 1
-                            End If
+                            ' As in the climate block, the hour steps 1..24 and the day advances
+                            ' only when the hour wraps. Example: d=7, h=24 gives (7,24), (1,1),
+                            ' (1,2). WriteXml stores only the first record's day and hour, so the
+                            ' loaded values follow this rule whatever was saved.
                             defaultHour += 1
-                            If defaultHour = 25 Then defaultHour = 1
+                            If defaultHour = 25 Then
+                                defaultHour = 1
+                                defaultDay += 1
+                                If defaultDay = 8 Then
+                                    defaultDay = 1
+                                End If
+                            End If
                         Next
                     End If
                     If reader.Name = "schedule" AndAlso reader.NodeType = XmlNodeType.EndElement Then
@@ -282,14 +284,16 @@ Namespace EN_ISO_DIS_52016
                             climateTailored(i).day = defaultDay
                             climateTailored(i).week = defaultWeek
                             climateTailored(i).year = defaultYear
-                            ' Same stepping as schedule: day and hour both advance on every
-                            ' record, unlike the climate block.
-                            defaultDay += 1
-                            If defaultDay = 8 Then
-                                defaultDay = 1
-                            End If
+                            ' Same stepping as schedule and the climate block: the day advances
+                            ' only when the hour wraps.
                             defaultHour += 1
-                            If defaultHour = 25 Then defaultHour = 1
+                            If defaultHour = 25 Then
+                                defaultHour = 1
+                                defaultDay += 1
+                                If defaultDay = 8 Then
+                                    defaultDay = 1
+                                End If
+                            End If
                         Next
                     End If
                     If reader.Name = "climatetailored" AndAlso reader.NodeType = XmlNodeType.EndElement Then
@@ -314,7 +318,6 @@ Namespace EN_ISO_DIS_52016
                             Dim sqn As New clEN_ISO_DIS_52016_Probes
                             For i = 0 To numDati - 1
 
-                                reader.ReadStartElement("s")
                                 Dim cSncr As New clEN_ISO_DIS_52016_Probe
                                 If reader.MoveToAttribute("a") Then cSncr.asoleli = Val(reader.GetAttribute("a"))
                                 If reader.MoveToAttribute("e") Then cSncr.extraF = Val(reader.GetAttribute("e"))
@@ -328,6 +331,7 @@ Namespace EN_ISO_DIS_52016
                                 If reader.MoveToAttribute("t1") Then cSncr.Teta_nodoEst = Val(reader.GetAttribute("t1"))
                                 If reader.MoveToAttribute("t2") Then cSncr.T_int_r_mn = Val(reader.GetAttribute("t2"))
                                 If reader.MoveToAttribute("w") Then cSncr.Wksol = Val(reader.GetAttribute("w"))
+                                reader.ReadStartElement("s")
                                 If reader.Name = "s" AndAlso reader.NodeType = XmlNodeType.EndElement Then
                                     reader.ReadEndElement()
                                 End If
@@ -349,10 +353,10 @@ Namespace EN_ISO_DIS_52016
                 End If
 
 
-                ' The text is day/month/year. CDate parses it using the current culture's date
-                ' order. A file without this element loads as 2010-01-01.
+                ' The text is day/month/year. It is parsed with that fixed order, whatever the
+                ' current culture. A file without this element loads as 2010-01-01.
                 If reader.Name = "DataCalcolo" Then
-                    DataCalcolo = CDate(reader.ReadElementString("DataCalcolo"))
+                    DataCalcolo = DateTime.ParseExact(reader.ReadElementString("DataCalcolo"), "dd/MM/yyyy H:m", System.Globalization.CultureInfo.InvariantCulture)
                 Else
                     DataCalcolo = New DateTime(2010, 1, 1)
                 End If

@@ -443,13 +443,13 @@ Partial Public Class clEN_ISO_DIS_52016
                         schedule(i).day = inizioDay
                         schedule(i).week = tot1
                         schedule(i).year = tot2
-                        inizioDay += 1
-                        If inizioDay = 8 Then
-                            inizioDay = 1
-                        End If
                         inizioOra += 1
                         If inizioOra = 25 Then
                             inizioOra = 1
+                            inizioDay += 1
+                            If inizioDay = 8 Then
+                                inizioDay = 1
+                            End If
                         End If
 
 
@@ -540,7 +540,6 @@ Partial Public Class clEN_ISO_DIS_52016
                         reader.ReadStartElement("snd")
                         Dim Props As New clEN_ISO_DIS_52016_Probes
                         For ii As Integer = 0 To ns - 1
-                            reader.ReadStartElement("s")
                             Dim Prop As New clEN_ISO_DIS_52016_Probe
                             If reader.MoveToAttribute("a") Then Prop.asoleli = Val(reader.GetAttribute("a"))
                             If reader.MoveToAttribute("e") Then Prop.extraF = Val(reader.GetAttribute("e"))
@@ -555,6 +554,7 @@ Partial Public Class clEN_ISO_DIS_52016
                             If reader.MoveToAttribute("t1") Then Prop.Teta_nodoEst = Val(reader.GetAttribute("t1"))
                             If reader.MoveToAttribute("t2") Then Prop.T_int_r_mn = Val(reader.GetAttribute("t2"))
                             If reader.MoveToAttribute("w") Then Prop.Wksol = Val(reader.GetAttribute("w"))
+                            reader.ReadStartElement("s")
                             If reader.Name = "s" AndAlso reader.NodeType = XmlNodeType.EndElement Then
                                 reader.ReadEndElement()
                             End If
@@ -577,9 +577,9 @@ Partial Public Class clEN_ISO_DIS_52016
 
 
             If reader.Name = "DataCalcolo" Then
-                ' The text is converted using the current culture settings, and a fixed default is
-                ' used when the element is absent.
-                DataCalcolo = CType(reader.ReadElementString("DataCalcolo"), Date)
+                ' The text is day/month/year, parsed with that fixed order whatever the current
+                ' culture; a fixed default is used when the element is absent.
+                DataCalcolo = DateTime.ParseExact(reader.ReadElementString("DataCalcolo"), "dd/MM/yyyy H:m", System.Globalization.CultureInfo.InvariantCulture)
             Else
                 DataCalcolo = #01/01/2010#
             End If
