@@ -422,32 +422,32 @@ Namespace EN_ISO_DIS_52016
                             ' Probe keys are created on the first sample, before any day boundary
                             ' can occur. The flush block can therefore read probesMax(sondaID) and
                             ' the related entries without a missing key.
-                            If Not probesMax.ContainsKey(sondaID) Then probesMax.Add(sondaID, 0.0)
-                            If Not probesMin.ContainsKey(sondaID) Then probesMin.Add(sondaID, 0.0)
+                            If Not probesMax.ContainsKey(sondaID) Then probesMax.Add(sondaID, Double.MinValue)
+                            If Not probesMin.ContainsKey(sondaID) Then probesMin.Add(sondaID, Double.MaxValue)
                             If Not probes.ContainsKey(sondaID) Then probes.Add(sondaID, 0.0)
 
                             probesMax(sondaID) = Math.Max(probesMax(sondaID), .IsoleliTot)
                             probesMin(sondaID) = Math.Min(probesMin(sondaID), .IsoleliTot)
                             probes(sondaID) += .IsoleliTot
 
-                            If Not probesMaxP.ContainsKey(sondaID) Then probesMaxP.Add(sondaID, 0.0)
-                            If Not probesMinP.ContainsKey(sondaID) Then probesMinP.Add(sondaID, 0.0)
+                            If Not probesMaxP.ContainsKey(sondaID) Then probesMaxP.Add(sondaID, Double.MinValue)
+                            If Not probesMinP.ContainsKey(sondaID) Then probesMinP.Add(sondaID, Double.MaxValue)
                             If Not probesP.ContainsKey(sondaID) Then probesP.Add(sondaID, 0.0)
 
                             probesMaxP(sondaID) = Math.Max(probesMaxP(sondaID), .Teta_nodoEst)
                             probesMinP(sondaID) = Math.Min(probesMinP(sondaID), .Teta_nodoEst)
                             probesP(sondaID) += .Teta_nodoEst
 
-                            If Not probesMaxT.ContainsKey(sondaID) Then probesMaxT.Add(sondaID, 0.0)
-                            If Not probesMinT.ContainsKey(sondaID) Then probesMinT.Add(sondaID, 0.0)
+                            If Not probesMaxT.ContainsKey(sondaID) Then probesMaxT.Add(sondaID, Double.MinValue)
+                            If Not probesMinT.ContainsKey(sondaID) Then probesMinT.Add(sondaID, Double.MaxValue)
                             If Not probesT.ContainsKey(sondaID) Then probesT.Add(sondaID, 0.0)
 
                             probesMaxT(sondaID) = Math.Max(probesMaxT(sondaID), .T_int_r_mn)
                             probesMinT(sondaID) = Math.Min(probesMinT(sondaID), .T_int_r_mn)
                             probesT(sondaID) += .T_int_r_mn
 
-                            If Not probesMaxF.ContainsKey(sondaID) Then probesMaxF.Add(sondaID, 0.0)
-                            If Not probesMinF.ContainsKey(sondaID) Then probesMinF.Add(sondaID, 0.0)
+                            If Not probesMaxF.ContainsKey(sondaID) Then probesMaxF.Add(sondaID, Double.MinValue)
+                            If Not probesMinF.ContainsKey(sondaID) Then probesMinF.Add(sondaID, Double.MaxValue)
                             If Not probesF.ContainsKey(sondaID) Then probesF.Add(sondaID, 0.0)
 
                             probesMaxF(sondaID) = Math.Max(probesMaxF(sondaID), .Fi_sol_zi)

@@ -498,10 +498,10 @@ Namespace EN_ISO_DIS_52016
                         ' are created the first time that probe is seen.
                         Dim sonInterpolatoPasso As clEN_ISO_DIS_52016_Probe = Me.Sonde(key).GetPasso(ftj)
                         If (Not SonIsoleliMax.ContainsKey(key)) Then
-                            SonIsoleliMax.Add(key, 0)
+                            SonIsoleliMax.Add(key, Double.MinValue)
                         End If
                         If (Not SonIsoleliMin.ContainsKey(key)) Then
-                            SonIsoleliMin.Add(key, 0)
+                            SonIsoleliMin.Add(key, Double.MaxValue)
                         End If
                         If (Not SonIsoleliSomma.ContainsKey(key)) Then
                             SonIsoleliSomma.Add(key, 0)
@@ -510,10 +510,10 @@ Namespace EN_ISO_DIS_52016
                         SonIsoleliMin(key) = Math.Min(SonIsoleliMin(key), sonInterpolatoPasso.IsoleliTot)
                         SonIsoleliSomma(key) += sonInterpolatoPasso.IsoleliTot
                         If (Not SonTeta_nodoEstMax.ContainsKey(key)) Then
-                            SonTeta_nodoEstMax.Add(key, 0)
+                            SonTeta_nodoEstMax.Add(key, Double.MinValue)
                         End If
                         If (Not SonTeta_nodoEstMin.ContainsKey(key)) Then
-                            SonTeta_nodoEstMin.Add(key, 0)
+                            SonTeta_nodoEstMin.Add(key, Double.MaxValue)
                         End If
                         If (Not SonTeta_nodoEstSomma.ContainsKey(key)) Then
                             SonTeta_nodoEstSomma.Add(key, 0)
@@ -522,10 +522,10 @@ Namespace EN_ISO_DIS_52016
                         SonTeta_nodoEstMin(key) = Math.Min(SonTeta_nodoEstMin(key), sonInterpolatoPasso.Teta_nodoEst)
                         SonTeta_nodoEstSomma(key) += sonInterpolatoPasso.Teta_nodoEst
                         If (Not SonT_int_r_mnMax.ContainsKey(key)) Then
-                            SonT_int_r_mnMax.Add(key, 0)
+                            SonT_int_r_mnMax.Add(key, Double.MinValue)
                         End If
                         If (Not SonT_int_r_mnMin.ContainsKey(key)) Then
-                            SonT_int_r_mnMin.Add(key, 0)
+                            SonT_int_r_mnMin.Add(key, Double.MaxValue)
                         End If
                         If (Not SonT_int_r_mnSomma.ContainsKey(key)) Then
                             SonT_int_r_mnSomma.Add(key, 0)
@@ -534,10 +534,10 @@ Namespace EN_ISO_DIS_52016
                         SonT_int_r_mnMin(key) = Math.Min(SonT_int_r_mnMin(key), sonInterpolatoPasso.T_int_r_mn)
                         SonT_int_r_mnSomma(key) += sonInterpolatoPasso.T_int_r_mn
                         If (Not SonFi_sol_ziMax.ContainsKey(key)) Then
-                            SonFi_sol_ziMax.Add(key, 0)
+                            SonFi_sol_ziMax.Add(key, Double.MinValue)
                         End If
                         If (Not SonFi_sol_ziMin.ContainsKey(key)) Then
-                            SonFi_sol_ziMin.Add(key, 0)
+                            SonFi_sol_ziMin.Add(key, Double.MaxValue)
                         End If
                         If (Not SonFi_sol_ziSomma.ContainsKey(key)) Then
                             SonFi_sol_ziSomma.Add(key, 0)
