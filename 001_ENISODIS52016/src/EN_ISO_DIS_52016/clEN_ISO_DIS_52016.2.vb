@@ -136,8 +136,8 @@ Partial Public Class clEN_ISO_DIS_52016
 
             ' The GUID fills the {0} placeholder, giving one XML file per instance in the given
             ' folder.
-            Dim nf As String = Path.Combine(cartella, "motoreOrario_{0}.xml")
-            nf = String.Format(nf, GUID)
+            Dim nf As String = String.Format("motoreOrario_{0}.xml", GUID)
+            nf = Path.Combine(cartella, nf)
 
             Return nf
         End Get
@@ -173,9 +173,9 @@ Partial Public Class clEN_ISO_DIS_52016
 
 #Region "Procedures"
     Public Sub CaricaClima(nf As String)
-        ' Any failure in reading is skipped silently, so a malformed file can leave climate only
-        ' partly filled. The close calls at the end still run.
-        On Error Resume Next
+        ' Any failure in reading closes the file and is passed on to the caller; climate may then
+        ' be only partly filled.
+        On Error GoTo ErroreLettura
         Dim sr As New StreamReader(nf)
         Dim xr As New XmlTextReader(sr)
         ' External resources named in the file are not resolved while reading.
@@ -273,6 +273,12 @@ Partial Public Class clEN_ISO_DIS_52016
         xr.ReadEndElement()
         xr.Close()
         sr.Close()
+        Exit Sub
+ErroreLettura:
+        Dim ex As Exception = Err.GetException()
+        If xr IsNot Nothing Then xr.Close()
+        If sr IsNot Nothing Then sr.Close()
+        Throw ex
     End Sub
 
     Public Function HoursCount() As Integer

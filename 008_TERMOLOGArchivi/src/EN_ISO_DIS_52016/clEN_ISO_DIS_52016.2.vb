@@ -26,10 +26,9 @@ Partial Public Class clEN_ISO_DIS_52016
 
   Public ReadOnly Property fileName(ByVal cartella As String) As String
     Get
-      Dim percorso = IO.Path.Combine(cartella, "motoreOrario_{0}.xml")
-
-      ' Combine runs first and Format then fills {0} with GUID, giving one file per instance.
-      percorso = String.Format(percorso, GUID)
+      ' Format fills {0} of the file name alone with GUID, giving one file per instance; the
+      ' folder is then combined as it is.
+      Dim percorso = IO.Path.Combine(cartella, String.Format("motoreOrario_{0}.xml", GUID))
       Return percorso
     End Get
   End Property
