@@ -129,7 +129,9 @@ Partial Public Class clEN_ISO_DIS_52016
                     ' hours counted from DataStart.
                     Dim srStartD = New Date(newDal.Year, ListSchedule_Tau(idx3).Dal.Date.Month, ListSchedule_Tau(idx3).Dal.Date.Day)
                     Dim srEndD = New Date(newDal.Year, ListSchedule_Tau(idx3).Al.Date.Month, ListSchedule_Tau(idx3).Al.Date.Day)
+                    If srEndD < srStartD Then srStartD = srStartD.AddYears(-1)
                     tau.da = DateDiff(DateInterval.Hour, oldDal, srStartD)
+                    If tau.da < 0 Then tau.da = 0
                     ' The extra 24 hours include the whole end day. An end day 10 days after
                     ' DataStart gives a = 240 + 24 = 264.
                     tau.a = DateDiff(DateInterval.Hour, oldDal, srEndD) + 24
@@ -157,15 +159,17 @@ Partial Public Class clEN_ISO_DIS_52016
 
                     pDizTau.Add(tau)
 
-                    ' A period touching December gets a second copy dated in DataStart's year, so
-                    ' a calculation span crossing the year boundary is covered in both years.
+                    ' A period touching December or crossing the new year gets a second copy
+                    ' dated in DataStart's year, so a calculation span crossing the year boundary
+                    ' is covered in both years.
                     ' pDizTau can therefore hold two entries with the same id.
-                    If (srStartD.Month = 12 OrElse srEndD.Month = 12) Then
+                    If (srStartD.Month = 12 OrElse srEndD.Month = 12 OrElse srEndD.Year <> srStartD.Year) Then
 
                         Dim tauBis = New TauWindows
                         tauBis.id = ListSchedule_Tau(idx3).IdSerramento
                         Dim srStartDBis = New Date(oldDal.Year, ListSchedule_Tau(idx3).Dal.Date.Month, ListSchedule_Tau(idx3).Dal.Date.Day)
                         Dim srEndDBis = New Date(oldDal.Year, ListSchedule_Tau(idx3).Al.Date.Month, ListSchedule_Tau(idx3).Al.Date.Day)
+                        If srEndDBis < srStartDBis Then srEndDBis = srEndDBis.AddYears(1)
                         tauBis.da = DateDiff(DateInterval.Hour, oldDal, srStartDBis)
                         tauBis.a = DateDiff(DateInterval.Hour, oldDal, srEndDBis) + 24
                         tauBis.ControlloI = ListSchedule_Tau(idx3).ListaCalcolo(0).Controllo
@@ -348,15 +352,17 @@ Partial Public Class clEN_ISO_DIS_52016
         End If
 
 
-        ' Mass balance over one step. Supply humidity is weighted by rho_a·Five_mech_zi, the
-        ' previous zone humidity by rho_a·netVol, and Gint is added. With zero flow this reduces
-        ' to x_prev + Gint / (rho_a·netVol).
-        Me.output_t(k).xint_central = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * Me.output_t(k).xsup_central + (Me.input_t(k).Gint / 1) + Me.general.rho_a * Me.general.netVol * xZone_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi + Me.general.rho_a * Me.general.netVol)
+        ' Mass balance over one step of cSeconds. Five_mech_zi (m³/s) and Gint (kg/s) are rates,
+        ' so both are multiplied by cSeconds: supply humidity is weighted by
+        ' rho_a·Five_mech_zi·cSeconds, the previous zone humidity by rho_a·netVol, and
+        ' Gint·cSeconds is added. With zero flow this reduces to x_prev + Gint·cSeconds /
+        ' (rho_a·netVol).
+        Me.output_t(k).xint_central = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * Me.output_t(k).xsup_central + (Me.input_t(k).Gint * cSeconds) + Me.general.rho_a * Me.general.netVol * xZone_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds + Me.general.rho_a * Me.general.netVol)
 
 
         ' Same balance, but with the untreated supply xsup. It chains on the previous untreated
         ' value, so it never sees the clamp applied below.
-        Me.output_t(k).xint_local_untreated = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * Me.input_t(k).xsup + (Me.input_t(k).Gint / 1) + Me.general.rho_a * Me.general.netVol * xZona_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi + Me.general.rho_a * Me.general.netVol)
+        Me.output_t(k).xint_local_untreated = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * Me.input_t(k).xsup + (Me.input_t(k).Gint * cSeconds) + Me.general.rho_a * Me.general.netVol * xZona_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds + Me.general.rho_a * Me.general.netVol)
 
 
         ' Clamps the untreated humidity to [xset_min, xset_max], again using += on a zero start.
@@ -391,7 +397,7 @@ Partial Public Class clEN_ISO_DIS_52016
         If (Me.output_t(k).xint_local > Me.output_t(k).xint_local_untreated) Then
             ' Moisture to add to reach xset_min. A negative result is clipped to 0, so this load
             ' is never negative.
-            Dim delta As Double = ((Me.general.rho_a * Me.input_t(k).Five_mech_zi * (Me.output_t(k).xset_min - Me.input_t(k).xsup)) - (Me.input_t(k).Gint / 1) + Me.general.rho_a * Me.general.netVol * (Me.output_t(k).xset_min - xZonaLocal_1))
+            Dim delta As Double = ((Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * (Me.output_t(k).xset_min - Me.input_t(k).xsup)) - (Me.input_t(k).Gint * cSeconds) + Me.general.rho_a * Me.general.netVol * (Me.output_t(k).xset_min - xZonaLocal_1))
             If (delta < 0) Then
                 delta = 0
             End If
@@ -408,7 +414,7 @@ Partial Public Class clEN_ISO_DIS_52016
         If (Me.output_t(k).xint_local < Me.output_t(k).xint_local_untreated) Then
             ' Mirror of the humidification case with the signs reversed, so moisture to remove
             ' counts as positive. Also clipped at 0.
-            Dim delta As Double = (-Me.general.rho_a * Me.input_t(k).Five_mech_zi * (Me.output_t(k).xset_max - Me.input_t(k).xsup)) + (Me.input_t(k).Gint / 1) - Me.general.rho_a * Me.general.netVol * (Me.output_t(k).xset_max - xZonaLocal_1)
+            Dim delta As Double = (-Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * (Me.output_t(k).xset_max - Me.input_t(k).xsup)) + (Me.input_t(k).Gint * cSeconds) - Me.general.rho_a * Me.general.netVol * (Me.output_t(k).xset_max - xZonaLocal_1)
             If (delta < 0) Then
                 delta = 0
             End If
@@ -483,9 +489,9 @@ Partial Public Class clEN_ISO_DIS_52016
         End If
 
 
-        pOutput_t(k).xint_central = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * pOutput_t(k).xsup_central + (Me.input_t(k).Gint) + Me.general.rho_a * Me.general.netVol * xZone_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi + Me.general.rho_a * Me.general.netVol)
+        pOutput_t(k).xint_central = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * pOutput_t(k).xsup_central + (Me.input_t(k).Gint * cSeconds) + Me.general.rho_a * Me.general.netVol * xZone_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds + Me.general.rho_a * Me.general.netVol)
 
-        pOutput_t(k).xint_local_untreated = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * Me.input_t(k).xsup + (Me.input_t(k).Gint) + Me.general.rho_a * Me.general.netVol * xZona_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi + Me.general.rho_a * Me.general.netVol)
+        pOutput_t(k).xint_local_untreated = (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * Me.input_t(k).xsup + (Me.input_t(k).Gint * cSeconds) + Me.general.rho_a * Me.general.netVol * xZona_1) / (Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds + Me.general.rho_a * Me.general.netVol)
 
         pOutput_t(k).xint_local = 0
 
@@ -514,7 +520,7 @@ Partial Public Class clEN_ISO_DIS_52016
         'FiHUM_nd Me.output_t(k).xint_local > Me.output_t(k).xint_local_untreated
 
         If (pOutput_t(k).xint_local > pOutput_t(k).xint_local_untreated) Then
-            Dim delta As Double = ((Me.general.rho_a * Me.input_t(k).Five_mech_zi * (pOutput_t(k).xset_min - Me.input_t(k).xsup)) - (Me.input_t(k).Gint) + Me.general.rho_a * Me.general.netVol * (pOutput_t(k).xset_min - xZonaLocal_1))
+            Dim delta As Double = ((Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * (pOutput_t(k).xset_min - Me.input_t(k).xsup)) - (Me.input_t(k).Gint * cSeconds) + Me.general.rho_a * Me.general.netVol * (pOutput_t(k).xset_min - xZonaLocal_1))
             If (delta < 0) Then
                 delta = 0
             End If
@@ -527,7 +533,7 @@ Partial Public Class clEN_ISO_DIS_52016
         'FiDHU_nd Me.output_t(k).xint_local_untreated > Me.output_t(k).xint_local
 
         If (pOutput_t(k).xint_local < pOutput_t(k).xint_local_untreated) Then
-            Dim delta As Double = (-Me.general.rho_a * Me.input_t(k).Five_mech_zi * (pOutput_t(k).xset_max - Me.input_t(k).xsup)) + (Me.input_t(k).Gint) - Me.general.rho_a * Me.general.netVol * (pOutput_t(k).xset_max - xZonaLocal_1)
+            Dim delta As Double = (-Me.general.rho_a * Me.input_t(k).Five_mech_zi * cSeconds * (pOutput_t(k).xset_max - Me.input_t(k).xsup)) + (Me.input_t(k).Gint * cSeconds) - Me.general.rho_a * Me.general.netVol * (pOutput_t(k).xset_max - xZonaLocal_1)
             If (delta < 0) Then
                 delta = 0
             End If

@@ -161,8 +161,10 @@ Partial Public Class clEN_ISO_DIS_52016
                         ' starting on 1 Jan, Al = 2 Jan gives 24 + 24 = 48.
                         DalDate = New Date(d2.Year, schedulings(i).Dal.Date.Month, schedulings(i).Dal.Date.Day)
                         AlDate = New Date(d2.Year, schedulings(i).Al.Date.Month, schedulings(i).Al.Date.Day)
+                        If AlDate < DalDate Then DalDate = DalDate.AddYears(-1)
 
                         tauW.da = DateDiff(DateInterval.Hour, d1, DalDate)
+                        If tauW.da < 0 Then tauW.da = 0
                         tauW.a = DateDiff(DateInterval.Hour, d1, AlDate) + 24
 
                         ' Only the first ListaCalcolo entry and row 1 of Presenza are read: 24
@@ -190,15 +192,16 @@ Partial Public Class clEN_ISO_DIS_52016
                         Next
                         pDizTau.Add(tauW)
 
-                        ' A range touching December gets a second copy placed in the start year,
-                        ' with its start clamped to hour 0, so the part that falls at the
-                        ' beginning of the period is covered.
-                        If DalDate.Month = 12 OrElse AlDate.Month = 12 Then
+                        ' A range touching December or crossing the new year gets a second copy
+                        ' placed in the start year, with its start clamped to hour 0, so the part
+                        ' that falls at the beginning of the period is covered.
+                        If DalDate.Month = 12 OrElse AlDate.Month = 12 OrElse AlDate.Year <> DalDate.Year Then
                             tauW = New TauWindows
 
                             tauW.id = schedulings(i).IdSerramento
                             DalDate = New Date(d1.Year, schedulings(i).Dal.Date.Month, schedulings(i).Dal.Date.Day)
                             AlDate = New Date(d1.Year, schedulings(i).Al.Date.Month, schedulings(i).Al.Date.Day)
+                            If AlDate < DalDate Then AlDate = AlDate.AddYears(1)
 
                             tauW.da = DateDiff(DateInterval.Hour, d1, DalDate)
                             tauW.a = DateDiff(DateInterval.Hour, d1, AlDate) + 24
@@ -382,12 +385,13 @@ Partial Public Class clEN_ISO_DIS_52016
         End If
 
         ' Moisture mass balance over one step: the new value is the previous room value and the
-        ' supply value, weighted by rho_a·netVol and rho_a·Five_mech_zi, plus Gint. If both
+        ' supply value, weighted by rho_a·netVol and rho_a·Five_mech_zi·cSeconds, plus Gint·cSeconds
+        ' (Five_mech_zi and Gint are rates per second, the step lasts cSeconds). If both
         ' ventilation and netVol are zero, the Double division gives NaN.
-        output_t(k).xint_central = (general.rho_a * input_t(k).Five_mech_zi * output_t(k).xsup_central + input_t(k).Gint + general.rho_a * general.netVol * xint_central_prec) /
-             (general.rho_a * input_t(k).Five_mech_zi + general.rho_a * general.netVol)
-        output_t(k).xint_local_untreated = (general.rho_a * input_t(k).Five_mech_zi * input_t(k).xsup + input_t(k).Gint + general.rho_a * general.netVol * xint_local_untreated_prec) /
-                         (general.rho_a * input_t(k).Five_mech_zi + general.rho_a * general.netVol)
+        output_t(k).xint_central = (general.rho_a * input_t(k).Five_mech_zi * cSeconds * output_t(k).xsup_central + input_t(k).Gint * cSeconds + general.rho_a * general.netVol * xint_central_prec) /
+             (general.rho_a * input_t(k).Five_mech_zi * cSeconds + general.rho_a * general.netVol)
+        output_t(k).xint_local_untreated = (general.rho_a * input_t(k).Five_mech_zi * cSeconds * input_t(k).xsup + input_t(k).Gint * cSeconds + general.rho_a * general.netVol * xint_local_untreated_prec) /
+                         (general.rho_a * input_t(k).Five_mech_zi * cSeconds + general.rho_a * general.netVol)
 
         ' Clamps the untreated humidity into [xset_min, xset_max]; only one of the three branches
         ' adds to the zero start value.
@@ -415,7 +419,7 @@ Partial Public Class clEN_ISO_DIS_52016
         ' Humidification applies only when clamping raised the humidity (room too dry). A negative
         ' balance becomes 0. h_we·kg/h/3600 gives W, e.g. 0.36 kg/h × 2466000 / 3600 = 246.6 W.
         If output_t(k).xint_local > output_t(k).xint_local_untreated Then
-            Dim tmpFiHUM_nd As Double = general.rho_a * input_t(k).Five_mech_zi * (output_t(k).xset_min - input_t(k).xsup) - input_t(k).Gint +
+            Dim tmpFiHUM_nd As Double = general.rho_a * input_t(k).Five_mech_zi * cSeconds * (output_t(k).xset_min - input_t(k).xsup) - input_t(k).Gint * cSeconds +
                 general.rho_a * general.netVol * (output_t(k).xset_min - xint_local_prec)
             If tmpFiHUM_nd < 0 Then
                 tmpFiHUM_nd = 0
@@ -431,7 +435,7 @@ Partial Public Class clEN_ISO_DIS_52016
         ' also becomes 0.
         If output_t(k).xint_local < output_t(k).xint_local_untreated Then
 
-            Dim tmpFiDHU_nd As Double = -general.rho_a * input_t(k).Five_mech_zi * (output_t(k).xset_max - input_t(k).xsup) + input_t(k).Gint -
+            Dim tmpFiDHU_nd As Double = -general.rho_a * input_t(k).Five_mech_zi * cSeconds * (output_t(k).xset_max - input_t(k).xsup) + input_t(k).Gint * cSeconds -
                   general.rho_a * general.netVol * (output_t(k).xset_max - xint_local_prec)
 
             If tmpFiDHU_nd < 0 Then
@@ -499,10 +503,10 @@ Partial Public Class clEN_ISO_DIS_52016
             xint_central_prec = pOutput_t(k - 1).xint_central
         End If
 
-        pOutput_t(k).xint_central = (general.rho_a * input_t(k).Five_mech_zi * pOutput_t(k).xsup_central + input_t(k).Gint + general.rho_a * general.netVol * xint_central_prec) /
-             (general.rho_a * input_t(k).Five_mech_zi + general.rho_a * general.netVol)
-        pOutput_t(k).xint_local_untreated = (general.rho_a * input_t(k).Five_mech_zi * input_t(k).xsup + input_t(k).Gint + general.rho_a * general.netVol * xint_local_untreated_prec) /
-                         (general.rho_a * input_t(k).Five_mech_zi + general.rho_a * general.netVol)
+        pOutput_t(k).xint_central = (general.rho_a * input_t(k).Five_mech_zi * cSeconds * pOutput_t(k).xsup_central + input_t(k).Gint * cSeconds + general.rho_a * general.netVol * xint_central_prec) /
+             (general.rho_a * input_t(k).Five_mech_zi * cSeconds + general.rho_a * general.netVol)
+        pOutput_t(k).xint_local_untreated = (general.rho_a * input_t(k).Five_mech_zi * cSeconds * input_t(k).xsup + input_t(k).Gint * cSeconds + general.rho_a * general.netVol * xint_local_untreated_prec) /
+                         (general.rho_a * input_t(k).Five_mech_zi * cSeconds + general.rho_a * general.netVol)
 
         pOutput_t(k).xint_local = 0
         If pOutput_t(k).xint_local_untreated > pOutput_t(k).xset_min AndAlso
@@ -524,7 +528,7 @@ Partial Public Class clEN_ISO_DIS_52016
         End If
 
         If pOutput_t(k).xint_local > pOutput_t(k).xint_local_untreated Then
-            Dim tmpFiHUM_nd As Double = general.rho_a * input_t(k).Five_mech_zi * (pOutput_t(k).xset_min - input_t(k).xsup) - input_t(k).Gint +
+            Dim tmpFiHUM_nd As Double = general.rho_a * input_t(k).Five_mech_zi * cSeconds * (pOutput_t(k).xset_min - input_t(k).xsup) - input_t(k).Gint * cSeconds +
                 general.rho_a * general.netVol * (pOutput_t(k).xset_min - xint_local_prec)
             If tmpFiHUM_nd < 0 Then
                 tmpFiHUM_nd = 0
@@ -538,7 +542,7 @@ Partial Public Class clEN_ISO_DIS_52016
 
         If pOutput_t(k).xint_local < pOutput_t(k).xint_local_untreated Then
 
-            Dim tmpFiDHU_nd As Double = -general.rho_a * input_t(k).Five_mech_zi * (pOutput_t(k).xset_max - input_t(k).xsup) + input_t(k).Gint -
+            Dim tmpFiDHU_nd As Double = -general.rho_a * input_t(k).Five_mech_zi * cSeconds * (pOutput_t(k).xset_max - input_t(k).xsup) + input_t(k).Gint * cSeconds -
                   general.rho_a * general.netVol * (pOutput_t(k).xset_max - xint_local_prec)
 
             If tmpFiDHU_nd < 0 Then
