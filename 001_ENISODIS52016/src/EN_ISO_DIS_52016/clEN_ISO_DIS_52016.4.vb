@@ -302,7 +302,7 @@ Namespace EN_ISO_DIS_52016
                 passoIniziale = 1
                 passoFinale = HoursCount()
             Else
-                passoIniziale = general.FromTimeStep + 1 - periodoCalibrazione
+                passoIniziale = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
                 passoFinale = general.ToTimeStep + 1
             End If
 
@@ -719,18 +719,23 @@ Namespace EN_ISO_DIS_52016
                                     Case E_ORIENTATION.E
                                         I_sol = climate(passo - 1).I_sol_E
                                         I_sol_dir = climate(passo - 1).I_sol_E_Dir
+                                        azimut = Math.PI / 2
                                     Case E_ORIENTATION.N
                                         I_sol = climate(passo - 1).I_sol_N
                                         I_sol_dir = climate(passo - 1).I_sol_N_Dir
+                                        azimut = Math.PI
                                     Case E_ORIENTATION.W
                                         I_sol = climate(passo - 1).I_sol_W
                                         I_sol_dir = climate(passo - 1).I_sol_W_Dir
+                                        azimut = -Math.PI / 2
                                     Case E_ORIENTATION.S
                                         I_sol = climate(passo - 1).I_sol_S
                                         I_sol_dir = climate(passo - 1).I_sol_S_Dir
+                                        azimut = 0
                                     Case E_ORIENTATION.H
                                         I_sol = climate(passo - 1).I_sol_H
                                         I_sol_dir = climate(passo - 1).I_sol_H_Dir
+                                        azimut = 0
                                 End Select
                             Else
                                 chiave = structures(iEl - 1).Beta.ToString("N0")

@@ -238,8 +238,8 @@ Partial Public Class clEN_ISO_DIS_52016
             stopTm = HoursCount() ' ora finale
         Else
             ' FromTimeStep and ToTimeStep are 0-based. The start moves back by periodoCalibrazione
-            ' hours so that the earlier hours warm up the state.
-            startTm = general.FromTimeStep + 1 - periodoCalibrazione ' ora iniziale
+            ' hours so that the earlier hours warm up the state, but not before the first hour.
+            startTm = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione) ' ora iniziale
             stopTm = general.ToTimeStep + 1 ' ora finale
         End If
 

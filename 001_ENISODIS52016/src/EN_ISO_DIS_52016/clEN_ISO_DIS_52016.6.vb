@@ -229,13 +229,12 @@ Namespace EN_ISO_DIS_52016
             Dim tsFine As Integer
 
             ' Both zero means the full year. Otherwise FromTimeStep/ToTimeStep are zero-based,
-            ' and the start is moved back by the warm-up. FromTimeStep must be at least
-            ' periodoCalibrazione - 1 so tsInizio stays ≥ 1.
+            ' and the start is moved back by the warm-up, but not before hour 1.
             If general.FromTimeStep = 0 AndAlso general.ToTimeStep = 0 Then
                 tsInizio = 1
                 tsFine = HoursCount()
             Else
-                tsInizio = general.FromTimeStep + 1 - periodoCalibrazione
+                tsInizio = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
                 tsFine = general.ToTimeStep + 1
             End If
 

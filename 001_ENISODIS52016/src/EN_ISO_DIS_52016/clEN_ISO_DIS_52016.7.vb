@@ -650,22 +650,27 @@ Namespace EN_ISO_DIS_52016
                                     Case E_ORIENTATION.E
                                         Solrinc = climate(i - 1).I_sol_E
                                         solrincdirect = climate(i - 1).I_sol_E_Dir
+                                        azimuth = Math.PI / 2
 
                                     Case E_ORIENTATION.N
                                         Solrinc = climate(i - 1).I_sol_N
                                         solrincdirect = climate(i - 1).I_sol_N_Dir
+                                        azimuth = Math.PI
 
                                     Case E_ORIENTATION.W
                                         Solrinc = climate(i - 1).I_sol_W
                                         solrincdirect = climate(i - 1).I_sol_W_Dir
+                                        azimuth = -Math.PI / 2
 
                                     Case E_ORIENTATION.S
                                         Solrinc = climate(i - 1).I_sol_S
                                         solrincdirect = climate(i - 1).I_sol_S_Dir
+                                        azimuth = 0
 
                                     Case E_ORIENTATION.H
                                         Solrinc = climate(i - 1).I_sol_H
                                         solrincdirect = climate(i - 1).I_sol_H_Dir
+                                        azimuth = 0
                                 End Select
                             Else
 

@@ -138,9 +138,9 @@ Partial Public Class clEN_ISO_DIS_52016
             tsInizio = 1
             tsFine = HoursCount()
         Else
-            ' The run starts 336 hours early for warm-up. The loops below index output_t(ts - 1),
-            ' so FromTimeStep must be at least 336.
-            tsInizio = general.FromTimeStep + 1 - periodoCalibrazione
+            ' The run starts 336 hours early for warm-up, but not before hour 1, since the loops
+            ' below index output_t(ts - 1).
+            tsInizio = Math.Max(1, general.FromTimeStep + 1 - periodoCalibrazione)
             tsFine = general.ToTimeStep + 1
         End If
 

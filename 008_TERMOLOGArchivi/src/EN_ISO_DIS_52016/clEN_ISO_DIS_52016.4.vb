@@ -835,18 +835,23 @@ Partial Public Class clEN_ISO_DIS_52016
                             Case E_ORIENTATION.E
                                 ElmPln_Sun = climate(step1 - 1).I_sol_E
                                 ElmPln_Sun_Dir = climate(step1 - 1).I_sol_E_Dir
+                                lPhi = FiRadiantiMezzi
                             Case E_ORIENTATION.N
                                 ElmPln_Sun = climate(step1 - 1).I_sol_N
                                 ElmPln_Sun_Dir = climate(step1 - 1).I_sol_N_Dir
+                                lPhi = Math.PI
                             Case E_ORIENTATION.W
                                 ElmPln_Sun = climate(step1 - 1).I_sol_W
                                 ElmPln_Sun_Dir = climate(step1 - 1).I_sol_W_Dir
+                                lPhi = -FiRadiantiMezzi
                             Case E_ORIENTATION.S
                                 ElmPln_Sun = climate(step1 - 1).I_sol_S
                                 ElmPln_Sun_Dir = climate(step1 - 1).I_sol_S_Dir
+                                lPhi = 0
                             Case E_ORIENTATION.H
                                 ElmPln_Sun = climate(step1 - 1).I_sol_H
                                 ElmPln_Sun_Dir = climate(step1 - 1).I_sol_H_Dir
+                                lPhi = 0
                         End Select
                     Else
 

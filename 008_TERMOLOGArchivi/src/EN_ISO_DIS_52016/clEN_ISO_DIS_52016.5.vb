@@ -792,23 +792,28 @@ serra:
                                     Case E_ORIENTATION.E
                                         Iradtot_locale = climate(itime - 1).I_sol_E
                                         Idirett_local = climate(itime - 1).I_sol_E_Dir
+                                        theta_free_temp = Math.PI / 2
 
                                     Case E_ORIENTATION.N
 
                                         Iradtot_locale = climate(itime - 1).I_sol_N
                                         Idirett_local = climate(itime - 1).I_sol_N_Dir
+                                        theta_free_temp = Math.PI
 
                                     Case E_ORIENTATION.W
                                         Iradtot_locale = climate(itime - 1).I_sol_W
                                         Idirett_local = climate(itime - 1).I_sol_W_Dir
+                                        theta_free_temp = -Math.PI / 2
 
                                     Case E_ORIENTATION.S
                                         Iradtot_locale = climate(itime - 1).I_sol_S
                                         Idirett_local = climate(itime - 1).I_sol_S_Dir
+                                        theta_free_temp = 0
 
                                     Case E_ORIENTATION.H
                                         Iradtot_locale = climate(itime - 1).I_sol_H
                                         Idirett_local = climate(itime - 1).I_sol_H_Dir
+                                        theta_free_temp = 0
 
                                 End Select
 

@@ -622,25 +622,30 @@ listaSonde As List(Of Integer)) As RisultatoCalcoloParziale
                                 Case E_ORIENTATION.E
                                     esol = climate(t - 1).I_sol_E
                                     esol_dir = climate(t - 1).I_sol_E_Dir
+                                    beta_Fresnel = Math.PI / 2
 
                                 Case E_ORIENTATION.N
 
                                     esol = climate(t - 1).I_sol_N
                                     esol_dir = climate(t - 1).I_sol_N_Dir
+                                    beta_Fresnel = Math.PI
 
                                 Case E_ORIENTATION.W
 
                                     esol = climate(t - 1).I_sol_W
                                     esol_dir = climate(t - 1).I_sol_W_Dir
+                                    beta_Fresnel = -Math.PI / 2
 
 
                                 Case E_ORIENTATION.S
                                     esol = climate(t - 1).I_sol_S
                                     esol_dir = climate(t - 1).I_sol_S_Dir
+                                    beta_Fresnel = 0.0
 
                                 Case E_ORIENTATION.H
                                     esol = climate(t - 1).I_sol_H
                                     esol_dir = climate(t - 1).I_sol_H_Dir
+                                    beta_Fresnel = 0.0
 
                             End Select
                         Else
