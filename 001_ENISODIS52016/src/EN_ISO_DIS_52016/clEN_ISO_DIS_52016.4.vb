@@ -628,10 +628,11 @@ Namespace EN_ISO_DIS_52016
                                 I_sol += I_sol_dir
 
                                 ' Automatic windows pick their transmittance from the shaded
-                                ' irradiance and record it in their history.
+                                ' irradiance and record it in their history, once per hour on the
+                                ' first pass.
                                 If structures(iEl - 1).IAuto Then
                                     structures(iEl - 1).tsol_eli = structures(iEl - 1).GetTSol_Eli_Auto(I_sol)
-                                    structures(iEl - 1).ISol_Eli_Storico_Push(I_sol)
+                                    If Not OK_Interated Then structures(iEl - 1).ISol_Eli_Storico_Push(I_sol)
                                 End If
                             End If
 

@@ -463,6 +463,7 @@ Partial Public Class clEN_ISO_DIS_52016
                     If I_dir > 0 Then
                         H_ombra = 0
                         d_overhang = 0
+                        h_overhang = 0
                         If structures(el - 1).overHang IsNot Nothing Then
                             h_overhang = structures(el - 1).overHang.Hk
                             d_overhang = structures(el - 1).overHang.Dk
@@ -548,14 +549,14 @@ Partial Public Class clEN_ISO_DIS_52016
                         I_tot += I_dir
                         If structures(el - 1).IAuto Then
                             structures(el - 1).tsol_eli = structures(el - 1).GetTSol_Eli_Auto(I_tot)
-                            structures(el - 1).ISol_Eli_Storico_Push(I_tot)
+                            If Not ricalcolo Then structures(el - 1).ISol_Eli_Storico_Push(I_tot)
                         End If
                     End If
                     ' Logs only for gammaRad = 0 and only on the first solve of the hour, so
                     ' reruns don't add duplicate lines.
                     If Test AndAlso gammaRad = 0 AndAlso Not ricalcolo Then System.IO.File.AppendAllText(file, climate(t - 1).month.ToString() & vbTab & climate(t - 1).monthday.ToString() & vbTab & climate(t - 1).hour.ToString() & vbTab & F_sh_v.ToString() & vbTab & I_dir.ToString() & vbTab & climate(t - 1).Fi.ToString() & vbTab & climate(t - 1).Alfa.ToString() & vbCrLf)
                     If Not I_tot = 0 Then
-                        ang_rel = Math.Abs((structures(el - 1).Gamma - climate(t - 1).Fi) / 90)
+                        ang_rel = Math.Abs((climate(t - 1).Fi - gammaRad) / rad90)
                         If ang_rel > 1 Then ang_rel = 1
                         ' At ang_rel = 0 g_ang is 1, and at ang_rel = 1 it is 0, whatever q_vetro
                         ' and p_vetro are. q_vetro must not be zero.
@@ -615,18 +616,23 @@ Partial Public Class clEN_ISO_DIS_52016
                             Case E_ORIENTATION.E
                                 I_tot = climate(t - 1).I_sol_E
                                 I_dir = climate(t - 1).I_sol_E_Dir
+                                gammaRad = Math.PI / 2
                             Case E_ORIENTATION.N
                                 I_tot = climate(t - 1).I_sol_N
                                 I_dir = climate(t - 1).I_sol_N_Dir
+                                gammaRad = Math.PI
                             Case E_ORIENTATION.W
                                 I_tot = climate(t - 1).I_sol_W
                                 I_dir = climate(t - 1).I_sol_W_Dir
+                                gammaRad = -Math.PI / 2
                             Case E_ORIENTATION.S
                                 I_tot = climate(t - 1).I_sol_S
                                 I_dir = climate(t - 1).I_sol_S_Dir
+                                gammaRad = 0
                             Case E_ORIENTATION.H
                                 I_tot = climate(t - 1).I_sol_H
                                 I_dir = climate(t - 1).I_sol_H_Dir
+                                gammaRad = 0
                         End Select
                     Else
                         chiaveBG = structures(el - 1).Beta.ToString("N0")
@@ -642,6 +648,7 @@ Partial Public Class clEN_ISO_DIS_52016
                     wk_sun = 0
                     If I_dir > 0 Then
                         H_ombra = 0
+                        h_overhang = 0
                         If structures(el - 1).overHang IsNot Nothing Then
                             h_overhang = structures(el - 1).overHang.Hk
                             d_overhang = structures(el - 1).overHang.Dk

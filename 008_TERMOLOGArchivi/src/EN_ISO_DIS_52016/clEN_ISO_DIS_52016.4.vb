@@ -631,6 +631,7 @@ Partial Public Class clEN_ISO_DIS_52016
 
                             hkovsun = 0
                             Dkov = 0
+                            Hkov = 0
                             If structures(Elmnt - 1).overHang IsNot Nothing Then
 
                                 Hkov = structures(Elmnt - 1).overHang.Hk
@@ -732,11 +733,11 @@ Partial Public Class clEN_ISO_DIS_52016
                             sngIsoleli += ElmPln_Sun_Dir
 
                             ' Automatic shading control reacts to the irradiance after external
-                            ' shading. The value is also pushed into the history used for its
-                            ' threshold time shift.
+                            ' shading. The value is also pushed, on the hour's first pass only,
+                            ' into the history used for its threshold time shift.
                             If structures(Elmnt - 1).IAuto Then
                                 structures(Elmnt - 1).tsol_eli = structures(Elmnt - 1).GetTSol_Eli_Auto(sngIsoleli)
-                                structures(Elmnt - 1).ISol_Eli_Storico_Push(sngIsoleli)
+                                If rp = False Then structures(Elmnt - 1).ISol_Eli_Storico_Push(sngIsoleli)
                             End If
 
                         End If
@@ -875,6 +876,7 @@ Partial Public Class clEN_ISO_DIS_52016
 
                         'Calcolo overHang normale
                         hkovsun = 0
+                        Hkov = 0
                         If structures(Elmnt - 1).overHang IsNot Nothing Then
 
                             Hkov = structures(Elmnt - 1).overHang.Hk

@@ -573,6 +573,7 @@ serra:
                             If Idirett_local > 0 Then
 
                                 overhang_o = 0
+                                overhang_Eai = 0
                                 lvetta_temp = 0
 
                                 'aggetto
@@ -692,7 +693,7 @@ serra:
                                 ' and records it for the time-shifted thresholds.
                                 If structures(kIndx - 1).IAuto Then
                                     structures(kIndx - 1).tsol_eli = structures(kIndx - 1).GetTSol_Eli_Auto(Iradtot_locale)
-                                    structures(kIndx - 1).ISol_Eli_Storico_Push(Iradtot_locale)
+                                    If Not esco_get_for Then structures(kIndx - 1).ISol_Eli_Storico_Push(Iradtot_locale)
                                 End If
                             End If
 
@@ -710,7 +711,7 @@ serra:
 
                             If Not Iradtot_locale = 0 Then
                                 'fw orario
-                                alfa_orig = Math.Abs((structures(kIndx - 1).Gamma - climate(itime - 1).Fi) / 90)
+                                alfa_orig = Math.Abs((climate(itime - 1).Fi - theta_free_temp) / (Math.PI / 2))
                                 If alfa_orig > 1 Then
                                     alfa_orig = 1
                                 End If
@@ -836,6 +837,7 @@ serra:
                         fin_larghezza_effettiva = 0
                         If Idirett_local > 0 Then
                             overhang_o = 0
+                            overhang_Eai = 0
                             'aggetto
                             If structures(jIndx - 1).overHang IsNot Nothing Then
                                 'altezza della parte non ombreggiata
