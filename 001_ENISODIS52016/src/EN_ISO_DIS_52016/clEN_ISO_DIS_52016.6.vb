@@ -328,6 +328,7 @@ Namespace EN_ISO_DIS_52016
                     ctrFineFineSI = (thCount + 1) * tsFineFineSI + periodoCalibrazione
                     ' The last chunk is capped at the year length.
                     If ctrFineFineSI > HoursCount() Then ctrFineFineSI = HoursCount()
+                    If thCount = numThread - 1 Then ctrFineFineSI = HoursCount()
 
                     lstTimeStepFine.Add(ctrFineFineSI)
                 Next
@@ -346,6 +347,7 @@ Namespace EN_ISO_DIS_52016
 
                     ctrFineFineSI = ctrFineInizioSI + tsFineFineSI
                     If ctrFineFineSI > HoursCount() Then ctrFineFineSI = HoursCount()
+                    If i = numThread - 1 Then ctrFineFineSI = tsFine
                     lstTimeStepFine.Add(ctrFineFineSI)
 
                     ctrFineInizioSI = ctrFineInizioSI + tsFineFineSI

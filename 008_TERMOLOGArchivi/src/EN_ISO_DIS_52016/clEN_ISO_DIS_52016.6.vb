@@ -238,7 +238,7 @@ Namespace EN_ISO_DIS_52016
                     If dumIni < 1 Then dumIni = 1
                     listaTimeStep_inizio.Add(dumIni)
                     dummy2 = (i + 1) * numStepPerThread + periodoCalibrazione
-                    If dummy2 > HoursCount() Then dummy2 = HoursCount()
+                    If dummy2 > HoursCount() OrElse i = numThreadPC - 1 Then dummy2 = HoursCount()
                     listaTimeStep_fine.Add(dummy2)
                 Next
             Else
@@ -257,6 +257,7 @@ Namespace EN_ISO_DIS_52016
                     If dumIni < 1 Then dumIni = 1
                     listaTimeStep_inizio.Add(dumIni)
                     dummy2 = dummy + numStepPerThread
+                    If i = numThreadPC - 1 AndAlso dummy2 < fineTime Then dummy2 = fineTime
                     If dummy2 > HoursCount() Then dummy2 = HoursCount()
                     listaTimeStep_fine.Add(dummy2)
                     dummy += numStepPerThread
