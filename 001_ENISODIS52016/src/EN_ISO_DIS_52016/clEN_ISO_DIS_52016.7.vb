@@ -555,7 +555,7 @@ Namespace EN_ISO_DIS_52016
                             If i_sol_for_f <> 0 Then
 
                                 ' The ratio is capped at 1 before it enters the angle polynomial.
-                                cos_dfi = Math.Abs(listStructures(numthread)(j - 1).Gamma - climate(i - 1).Fi) / 90
+                                cos_dfi = Math.Abs(Math.IEEERemainder(climate(i - 1).Fi - azimuth, 2 * Math.PI)) * (180 / Math.PI) / 90
 
                                 If cos_dfi > 1 Then cos_dfi = 1
 

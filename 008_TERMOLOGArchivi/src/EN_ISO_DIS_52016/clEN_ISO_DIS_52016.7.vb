@@ -532,7 +532,7 @@ listaSonde As List(Of Integer)) As RisultatoCalcoloParziale
                         If esol <> 0 Then
                             ' The angle ratio is capped at 1, so beyond 90 degrees A_ob takes its
                             ' value at 1.
-                            Dim Div_ob As Double = Math.Abs((listStructures(numthread)(eli - 1).Gamma - climate(t - 1).Fi) / 90.0R)
+                            Dim Div_ob As Double = Math.Abs((climate(t - 1).Fi - beta_Fresnel) / (Math.PI / 2))
                             If Div_ob > 1 Then
                                 Div_ob = 1.0R
                             End If
