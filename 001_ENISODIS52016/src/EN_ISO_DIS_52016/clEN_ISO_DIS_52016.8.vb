@@ -199,11 +199,11 @@ Partial Public Class clEN_ISO_DIS_52016
                 If inizio < 1 Then inizio = 1
                 listaInizio.Add(inizio)
                 oraFine = (nt + 1) * oreThread + periodoCalibrazione
-                If oraFine > HoursCount() Then oraFine = HoursCount()
+                If oraFine > HoursCount() OrElse nt = nThread - 1 Then oraFine = HoursCount()
                 listaFine.Add(oraFine)
             Next
         Else
-            oreDaCalcolare = tsFine - tsInizio - periodoCalibrazione
+            oreDaCalcolare = tsFine - tsInizio + 1 - periodoCalibrazione
             oreThread = CInt(oreDaCalcolare / nThread)
             ' Here oraInizio equals FromTimeStep, so thread nt keeps FromTimeStep + nt * oreThread
             ' up to, but not including, the next thread's start.
@@ -213,6 +213,7 @@ Partial Public Class clEN_ISO_DIS_52016
                 If inizio < 1 Then inizio = 1
                 listaInizio.Add(inizio)
                 oraFine = oraInizio + oreThread
+                If nt = nThread - 1 AndAlso oraFine < tsFine Then oraFine = tsFine
                 If oraFine > HoursCount() Then oraFine = HoursCount()
                 listaFine.Add(oraFine)
                 oraInizio = oraInizio + oreThread
@@ -238,6 +239,9 @@ Partial Public Class clEN_ISO_DIS_52016
         Next
 
         calcoloAnnullato = False
+        For Each semaforo As Semaphore In lstSemaforoCalcImp
+            semaforo.Dispose()
+        Next
         lstSemaforoCalcImp.Clear()
         For nt As Integer = 0 To listaInizio.Count - 1
             Dim tw As New threadWrapper
