@@ -531,10 +531,11 @@ Namespace EN_ISO_DIS_52016
 
                                 ' Irradiance-controlled screens take their transmittance from the
                                 ' shaded irradiance, so this must follow the shading step; the
-                                ' same value is pushed into the element's history.
+                                ' same value is pushed into the element's history, on the first
+                                ' pass only.
                                 If listStructures(numthread)(j - 1).IAuto Then
                                     listStructures(numthread)(j - 1).tsol_eli = listStructures(numthread)(j - 1).GetTSol_Eli_Auto(i_sol_for_f)
-                                    listStructures(numthread)(j - 1).ISol_Eli_Storico_Push(i_sol_for_f)
+                                    If Not flagno Then listStructures(numthread)(j - 1).ISol_Eli_Storico_Push(i_sol_for_f)
                                 End If
 
                             End If

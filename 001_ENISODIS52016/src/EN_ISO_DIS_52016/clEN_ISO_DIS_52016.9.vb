@@ -489,10 +489,10 @@ Partial Public Class clEN_ISO_DIS_52016
 
                                     ' With automatic control, the transmittance follows this
                                     ' step's shaded irradiance, which is then added to the
-                                    ' element's history.
+                                    ' element's history once per step, on the first pass.
                                     If .IAuto Then
                                         .tsol_eli = .GetTSol_Eli_Auto(i_sol_sub) 'cosi legge i cambiamenti orari
-                                        .ISol_Eli_Storico_Push(i_sol_sub)
+                                        If Not potenzaImpiantoF Then .ISol_Eli_Storico_Push(i_sol_sub)
                                     End If
                                 End If
 
@@ -602,22 +602,27 @@ Partial Public Class clEN_ISO_DIS_52016
                                 Case E_ORIENTATION.E
                                     i_sol_sub = climate(JAir - 1).I_sol_E
                                     i_sol_Dir_sub = climate(JAir - 1).I_sol_E_Dir
+                                    angoloSole = Math.PI / 2
 
                                 Case E_ORIENTATION.N
                                     i_sol_sub = climate(JAir - 1).I_sol_N
                                     i_sol_Dir_sub = climate(JAir - 1).I_sol_N_Dir
+                                    angoloSole = Math.PI
 
                                 Case E_ORIENTATION.W
                                     i_sol_sub = climate(JAir - 1).I_sol_W
                                     i_sol_Dir_sub = climate(JAir - 1).I_sol_W_Dir
+                                    angoloSole = -Math.PI / 2
 
                                 Case E_ORIENTATION.S
                                     i_sol_sub = climate(JAir - 1).I_sol_S
                                     i_sol_Dir_sub = climate(JAir - 1).I_sol_S_Dir
+                                    angoloSole = 0
 
                                 Case E_ORIENTATION.H
                                     i_sol_sub = climate(JAir - 1).I_sol_H
                                     i_sol_Dir_sub = climate(JAir - 1).I_sol_H_Dir
+                                    angoloSole = 0
 
                             End Select
 

@@ -377,7 +377,7 @@ Partial Public Class clEN_ISO_DIS_52016
 
 							If listStructures(numthread)(el - 1).IAuto Then
 								listStructures(numthread)(el - 1).tsol_eli = listStructures(numthread)(el - 1).GetTSol_Eli_Auto(ISol)
-								listStructures(numthread)(el - 1).ISol_Eli_Storico_Push(ISol)
+								If Not flagRicalcolo Then listStructures(numthread)(el - 1).ISol_Eli_Storico_Push(ISol)
 							End If
 						End If
 

@@ -506,12 +506,13 @@ listaSonde As List(Of Integer)) As RisultatoCalcoloParziale
                             esol += esol_dir
 
                             ' Automatic shading picks its transmittance from the shaded irradiance
-                            ' and pushes that irradiance into the element's history.
+                            ' and pushes that irradiance into the element's history, on the first
+                            ' pass only.
                             If listStructures(numthread)(eli - 1).IAuto Then
 
 
                                 listStructures(numthread)(eli - 1).tsol_eli = listStructures(numthread)(eli - 1).GetTSol_Eli_Auto(esol)
-                                listStructures(numthread)(eli - 1).ISol_Eli_Storico_Push(esol)
+                                If Not isSchermato Then listStructures(numthread)(eli - 1).ISol_Eli_Storico_Push(esol)
 
                             End If
 
