@@ -179,6 +179,7 @@ Partial Public Class clEN_ISO_DIS_52016
     End Sub
     Public Sub chiudi()
         receivingUDPClient.Close()
+        udpClient.Close()
     End Sub
     Public Shared Function GetCSV_Intermedio() As String
         Dim path As String = TERMOLOG.Strumenti.Programma.Folder_Archivi
@@ -413,7 +414,7 @@ Partial Public Class clEN_ISO_DIS_52016
         On Error Resume Next
         ' The round-trip through a date-only string drops the time of day, so the schedule starts
         ' at midnight of DataStart.
-        Dim dt As Date = Date.Parse(DataStart.ToString("dd/MM/yyyy"))
+        Dim dt As Date = Date.ParseExact(DataStart.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture), "dd/MM/yyyy", CultureInfo.InvariantCulture)
         Dim numeroOre As Integer = HoursCount()
         ' With zero hours the array still gets one slot.
         schedule = New clEN_ISO_DIS_52016_Schedule(CInt(IIf(numeroOre > 0, numeroOre - 1, 0))) {}

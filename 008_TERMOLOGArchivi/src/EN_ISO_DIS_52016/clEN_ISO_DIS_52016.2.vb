@@ -417,7 +417,7 @@ Partial Public Class clEN_ISO_DIS_52016
     On Error Resume Next
     ' Formatting and re-parsing drops the time of day, so hour 1 of the first entry starts at
     ' midnight of DataStart.
-    Dim tmp = Date.Parse(DataStart.ToString("dd/MM/yyyy"))
+    Dim tmp = Date.ParseExact(DataStart.ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture), "dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture)
     Dim count = Me.HoursCount
 
     ' With no climate data the array still gets one element, which is left Nothing.
