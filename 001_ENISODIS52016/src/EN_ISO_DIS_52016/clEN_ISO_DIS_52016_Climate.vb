@@ -256,7 +256,7 @@ Namespace EN_ISO_DIS_52016
           wd = Val(stringaSeparata(14))
 
           If giornoSettimana = 0 Then
-            giornoData = CDate(mese.ToString & "/" & giorno.ToString & "/" & anno.ToString).DayOfWeek
+            giornoData = New DateTime(anno, mese, giorno).DayOfWeek
             ' DayOfWeek has Sunday = 0; mapping it to 7 numbers the days Monday = 1 to Sunday = 7.
             If giornoData = DayOfWeek.Sunday Then
               giornoSettimana = 7
@@ -562,10 +562,10 @@ Namespace EN_ISO_DIS_52016
       strBuilder.AppendLine(String.Join(";", vettore))
 
       For Each dato As clEN_ISO_DIS_52016_Climate In climate
-        ' Records of the first month are skipped until the month changes, so a series starting
-        ' with December is written from January. If every record is in one month, only the header
+        ' Leading December records are skipped until the month changes, so a series starting
+        ' with December is written from January. If every record is in December, only the header
         ' is written.
-        If InizioGenerazione AndAlso dato.month = mese Then Continue For
+        If InizioGenerazione AndAlso dato.month = 12 Then Continue For
         InizioGenerazione = False
 
         vettore(0) = dato.year
@@ -579,6 +579,7 @@ Namespace EN_ISO_DIS_52016
           Case clEN_ISO_DIS_52016.E_TIPO_IMPORTAZIONE.SoloOrizzontale
             vettore(7) = Str(Math.Round(dato.I_sol_H, 2))
           Case clEN_ISO_DIS_52016.E_TIPO_IMPORTAZIONE.DirettaDiffusa
+            diretta = 0 : diffusa = 0
             RipartisciDirettaDiffusa(New DateTime(dato.year, dato.month, dato.monthday).DayOfYear, dato.hour, timezone, longitude, latitude, dato.I_sol_H, diretta, diffusa, False)
             vettore(7) = Str(Math.Round(diretta, 2))
             vettore(8) = Str(Math.Round(diffusa, 2))
@@ -771,6 +772,7 @@ Namespace EN_ISO_DIS_52016
             ' Splits the global into beam normal to the sun (calc_dir) and diffuse (calc_dif). The
             ' oriented totals come from the file. Each direct column is that beam times the cosine
             ' of incidence, clamped at 0 for surfaces facing away from the sun.
+            calc_dir = 0 : calc_dif = 0
             RipartisciDirettaDiffusa(data_iniziale.DayOfYear, ora, timezone, Longitudine, Latitudine, irr_sglob, calc_dir, calc_dif, False)
 
             irrad = Val(stringaSeparata(8))
@@ -957,9 +959,6 @@ Namespace EN_ISO_DIS_52016
         Umin(i) = Double.MaxValue
       Next
 
-      timezone = -7
-      Latitudine = 39.76
-      Longitudine = -104.86
       strBuilder.Clear()
       strBuilder.Clear()
       conta = 0
@@ -1067,7 +1066,9 @@ Namespace EN_ISO_DIS_52016
 
         Trif = Min(Trif, Te_air)
 
+        du_alg = Val(stringaSeparata(14))
         velventomedio += du_alg
+        contavelvento += 1
         ltemperature.Add(Te_air)
         temp_media_mensile(mese) += Te_air
         ConteggioMesi(mese) += 1
@@ -1183,7 +1184,7 @@ Namespace EN_ISO_DIS_52016
         a = Val(stringaSeparata(4)) 'Altitudine Solare
 
         If giornoSettimana = 0 Then
-          giornoData = CDate(mese.ToString & "/" & giorno.ToString & "/2010").DayOfWeek
+          giornoData = New DateTime(2010, mese, giorno).DayOfWeek
           If giornoData = DayOfWeek.Sunday Then
             giornoSettimana = 7
           Else
@@ -1283,7 +1284,7 @@ Namespace EN_ISO_DIS_52016
         a = Val(stringaSeparata(4)) 'Altitudine Solare
 
         If giornoSettimana = 0 Then
-          giornoData = CDate(mese.ToString & "/" & giorno.ToString & "/2010").DayOfWeek
+          giornoData = New DateTime(2010, mese, giorno).DayOfWeek
           If giornoData = DayOfWeek.Sunday Then
             giornoSettimana = 7
           Else
@@ -1651,7 +1652,7 @@ Namespace EN_ISO_DIS_52016
     Private Shared Function AlphaSole(ByVal DayOfYear As Integer, ByVal hour As Integer, ByVal timeZone As Double, ByVal longitudine As Double, ByVal latitudine As Double) As Double
       Dim Alfasole As Double = Gradi(Math.Asin(SinAlpha_sol(DayOfYear, hour, timeZone, longitudine, latitudine)))
       If Alfasole < 0.0001 Then Alfasole = 0
-      Return Alfasole / 180 / Math.PI
+      Return Radianti(Alfasole)
     End Function
 
     Private Shared Function PhiSole(ByVal DayOfYear As Integer, ByVal hour As Integer, ByVal timeZone As Double, ByVal longitudine As Double, ByVal latitudine As Double)
@@ -1672,7 +1673,7 @@ Namespace EN_ISO_DIS_52016
           effe = -(180 + fisol)
         End If
       End If
-      Return effe / 180 / Math.PI
+      Return Radianti(effe)
     End Function
 
     ''' <summary>
@@ -1687,9 +1688,9 @@ Namespace EN_ISO_DIS_52016
         Dim G_sol_on As Double = G_solar_const * (1 + (0.033 * Cos(Radianti(360 / 365 * DayOfYear))))
         Dim kt As Double = radiazione / G_sol_on
 
-        ' ClGlobal.prog is read first. The logistic fraction applies only when both the project
+        ' appendiceNaevlarix is read first. The logistic fraction applies only when both the project
         ' flag and appendiceNaevlarix are set.
-        If ClGlobal.prog.kt_naevlarix_abilitato AndAlso appendiceNaevlarix Then
+        If appendiceNaevlarix AndAlso ClGlobal.prog.kt_naevlarix_abilitato Then
           diffusa = 1 / (1 + Math.E ^ (-5 + 8.6 * kt)) * radiazione
         ElseIf kt <= 0.22 Then
           diffusa = radiazione * (1 - 0.09 * kt)
@@ -1839,6 +1840,7 @@ Namespace EN_ISO_DIS_52016
             ' A forward jump of more than one week, or any backward step, counts here. A
             ' difference of 20 or more is let through, so the year wrap from 52 to 1 passes.
             If Math.Abs(dati(currentHour).week - Valoreprec_week) < 20 AndAlso (dati(currentHour).week - Valoreprec_week > 1 OrElse dati(currentHour).week - Valoreprec_week < 0) Then
+              mesiDifettosi = "I dati climatici importati sono incompleti nel mese " & dati(currentHour).month.ToString
               If mesiDifettosi <> mesiDifettoso_precedente Then
                 errori.AppendLine(mesiDifettosi)
               End If
@@ -1878,7 +1880,7 @@ Namespace EN_ISO_DIS_52016
               sostituisci = False
               errori.AppendLine("I dati climatici importati sono incompleti. Mancano i valori riferiti ai giorni seguenti:")
             End If
-            While DateTime.Compare(currentDay, it_day.Data) <> 0
+            While DateTime.Compare(currentDay.Date, it_day.Data.Date) < 0
               errori.AppendLine(" - " & currentDay.ToString("dd MMMM"))
               currentDay = currentDay.AddDays(1)
             End While

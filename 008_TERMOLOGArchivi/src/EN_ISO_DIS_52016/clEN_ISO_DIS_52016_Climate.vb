@@ -280,7 +280,7 @@ Public Class clEN_ISO_DIS_52016_Climate
                 ' mapped from 0 to 7, so 1 is Monday and 7 Sunday. After that it advances by one
                 ' whenever the day of month changes, wrapping from 7 to 1.
                 If giorno_settimana = 0 Then
-                    giornoData = CDate(month.ToString & "/" & day.ToString & "/" & giorno1.ToString).DayOfWeek
+                    giornoData = New DateTime(giorno1, month, day).DayOfWeek
                     If giornoData = 0 Then
                         giorno_settimana = 7
                     Else
@@ -542,12 +542,11 @@ Public Class clEN_ISO_DIS_52016_Climate
         End Select
         newstring.AppendLine(String.Join(";", campi))
         If climate IsNot Nothing Then
-            ' Every leading record in the same month as the first one is skipped. From the first
-            ' record of another month on, all records are written.
-            Dim m0 As Integer = climate(0).month
+            ' Leading December records are skipped, so a series starting with December is written
+            ' from January. From the first record of another month on, all records are written.
             For Each dato In climate
                 If primoMese Then
-                    If dato.month = m0 Then
+                    If dato.month = 12 Then
                         Continue For
                     Else
                         primoMese = False
@@ -566,8 +565,8 @@ Public Class clEN_ISO_DIS_52016_Climate
                     Case clEN_ISO_DIS_52016.E_TIPO_IMPORTAZIONE.SoloOrizzontale
                         campi(7) = Str(Math.Round(dato.I_sol_H, 2))
                     Case clEN_ISO_DIS_52016.E_TIPO_IMPORTAZIONE.DirettaDiffusa
-                        Dim diretta As Double
-                        Dim diffusa As Double
+                        Dim diretta As Double = 0
+                        Dim diffusa As Double = 0
                         RipartisciDirettaDiffusa(New DateTime(dato.year, dato.month, dato.monthday).DayOfYear, dato.hour, timezone, longitudine, latitudine, dato.I_sol_H, diretta, diffusa)
                         campi(7) = Str(Math.Round(diretta, 2))
                         campi(8) = Str(Math.Round(diffusa, 2))
@@ -752,6 +751,7 @@ Public Class clEN_ISO_DIS_52016_Climate
                     ' surface.
                     Case 12
                         illu = Val(linesplit(7))
+                        coseno_teta = 0 : altezza_sole = 0
                         RipartisciDirettaDiffusa(curd.DayOfYear, ore, timezone, Longitudine, Latitudine, illu, coseno_teta, altezza_sole)
                         irr = Val(linesplit(8))
                         newstring.Append(Str(irr).Trim)
@@ -917,9 +917,6 @@ Public Class clEN_ISO_DIS_52016_Climate
             Tgiornaliero_orizzontale_min(indiceMese) = Double.MaxValue
         Next
 
-        timezone = -7
-        Latitudine = 39.76
-        Longitudine = -104.86
         Dim stepInGiorno As Integer
         newstring.Clear()
 
@@ -1563,7 +1560,7 @@ Public Class clEN_ISO_DIS_52016_Climate
         If alfa < 0.0001 Then
             alfa = 0
         End If
-        Return alfa / 180 / Math.PI
+        Return Radianti(alfa)
     End Function
 
     ''' <summary>
@@ -1579,7 +1576,7 @@ Public Class clEN_ISO_DIS_52016_Climate
         Dim m1 As Double = (Math.Cos(Radianti(latitudine)) * Math.Sin(Radianti(declination)) + Math.Sin(Radianti(latitudine)) * Math.Cos(Radianti(declination)) * Math.Cos(Radianti(180 - Ohm))) / Math.Cos(Math.Asin(alt))
         Dim S_gam As Double
         S_gam = If(m1 > 0 And m >= 0, 180 - alfa1, If(m1 < 0, alfa1, -(180 + alfa1)))
-        Return (S_gam / 180 / Math.PI)
+        Return Radianti(S_gam)
     End Function
 
     ''' <summary>
