@@ -220,8 +220,9 @@ Namespace EN_ISO_DIS_52016
 
                 For Each materiale_corrente As TERMOLOG.Archivi.Elementi.Materiale In tmp_opaca.Materiali
 
-                    ' Air cavities add no node and no conductance here; only the counters advance.
+                    ' Air cavities add no node; their resistance is carried into the next conductance.
                     If materiale_corrente.Tipo = TERMOLOG.Archivi.Tabelle.Materiale.eTipo.Camera_aria Then
+                        sommatoria_spessenti_rin_prec += 2 * resistenza_superf_interna * materiale_corrente.R
                         numstrati_opaco += 1
                         tiltcorrente += 1
                     Else
