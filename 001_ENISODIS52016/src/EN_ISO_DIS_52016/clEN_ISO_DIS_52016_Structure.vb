@@ -464,7 +464,7 @@ Public Class clEN_ISO_DIS_52016_Structure
         Else
             Me.Rc_eli = Rc_eli
         End If
-        If Rc_eli < 0 Then Me.Rc_eli = 1 / Ueli_inp
+        If Me.Rc_eli < 0 Then Me.Rc_eli = 1 / Ueli_inp
         If Subtype = E_SUBTYPE.GR Then
             hpli_1_eli = 4 / Me.Rc_eli 'In UNI 10344_1 area resistance [m²K/W]; lambda_g/2
         Else
@@ -723,6 +723,7 @@ Public Class clEN_ISO_DIS_52016_Structure
             If reader.MoveToAttribute("h5") Then hpli_1_eli_non_osc = Val(reader.GetAttribute("h5"))
             If reader.MoveToAttribute("h6") Then hpli_1_eli_osc = Val(reader.GetAttribute("h6"))
             If reader.MoveToAttribute("ts1") Then tsol_eli_nonschermato = Val(reader.GetAttribute("ts1"))
+            If reader.MoveToAttribute("ts2") Then tsol_eli_schermato = Val(reader.GetAttribute("ts2"))
             sz = reader.GetAttribute("ute")
             If sz <> "" Then SchemaUtente = CBool(sz)
             If reader.MoveToAttribute("bt") Then Beta = Val(reader.GetAttribute("bt"))
@@ -818,7 +819,7 @@ Public Class clEN_ISO_DIS_52016_Structure
                 obstacle.ReadXml(reader)
             End If
 
-            SchemaUtente = False
+            If sz = "" Then SchemaUtente = False
             ' The end tag is consumed only if the reader is on it.
             If reader.Name = "stru" And reader.NodeType = Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
 
@@ -870,6 +871,7 @@ Public Class clEN_ISO_DIS_52016_Structure
         writer.WriteAttributeString("h5", Str(hpli_1_eli_non_osc))
         writer.WriteAttributeString("h6", Str(hpli_1_eli_osc))
         writer.WriteAttributeString("ts1", Str(tsol_eli_nonschermato))
+        writer.WriteAttributeString("ts2", Str(tsol_eli_schermato))
         writer.WriteAttributeString("ute", CStr(SchemaUtente))
         writer.WriteAttributeString("bt", Str(Beta))
         writer.WriteAttributeString("gm", Str(Gamma))
@@ -981,7 +983,7 @@ Public Class clEN_ISO_DIS_52016_Structure
         If temp.Length = 11 Then
             'Creating collection containing all structures of this simulation
             strutture_gen = New List(Of clEN_ISO_DIS_52016_Structure)
-            Do Until EOF(i)
+            Do
                 ' Rows whose area field is not numeric, such as a header row, are skipped without
                 ' creating an element.
                 If IsNumeric(temp(10)) Then
@@ -1030,6 +1032,7 @@ Public Class clEN_ISO_DIS_52016_Structure
                 End If
                 ' The next row is read at the end of the loop because the first row was read
                 ' before the loop started.
+                If EOF(i) Then Exit Do
                 singola_riga = LineInput(i)
                 temp = Split(singola_riga, ";")
             Loop

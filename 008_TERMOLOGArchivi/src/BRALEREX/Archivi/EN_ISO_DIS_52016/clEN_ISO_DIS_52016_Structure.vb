@@ -965,7 +965,7 @@ Public Class clEN_ISO_DIS_52016_Structure
                 End If
             Next
 
-            SchemaUtente = False
+            If k = "" Then SchemaUtente = False
             ''***********************************************
             If (reader.Name = "stru" And reader.NodeType = System.Xml.XmlNodeType.EndElement) Then
 
