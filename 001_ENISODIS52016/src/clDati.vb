@@ -806,7 +806,7 @@ Public Class clDati
                 numGG = Date.DaysInMonth(2010, meseRe + 1) - (progettoCorrente.istanzaComune.GiornoINIZIALE_RISC - 1)
             Else
                 If meseRe + 1 = progettoCorrente.istanzaComune.MeseFINALE_RISC Then
-                    numGG = Date.DaysInMonth(2010, meseRe + 1) - progettoCorrente.istanzaComune.GiornoINIZIALE_RISC
+                    numGG = progettoCorrente.istanzaComune.GiornoFINALE_RISC
                 Else
                     ' Months after the start month, or before the end month, count in full.
                     ' This covers a season that wraps the new year, such as October to April.
