@@ -75,7 +75,7 @@ Public Class FixedLengthString
                 Return String.Empty
         End Select
     End Function
-    Public Function ToString() As String
+    Public Overrides Function ToString() As String
         Return Me.Value
     End Function
 End Class
