@@ -79,15 +79,18 @@ Public Class clRenderer
                 ' button it spans x 0..22 and y 0..21.
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
             If e.Item.Pressed Then
                 re = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                 br = New SolidBrush(CostantiColori.VERDE_SCURO)
                 g.FillRectangle(br, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                br.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
 
             ' A checked ToolStripButton or ToolStripMenuItem gets the same solid VERDE_SCURO
@@ -99,10 +102,12 @@ Public Class clRenderer
                     re = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                     br = New SolidBrush(CostantiColori.VERDE_SCURO)
                     g.FillRectangle(br, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                    br.Dispose()
 
                     pe = New Pen(CostantiColori.VERDE_SCURO)
                     re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                     g.DrawRectangle(pe, re)
+                    pe.Dispose()
                 End If
             End If
             If TypeOf e.Item Is ToolStripMenuItem Then
@@ -112,10 +117,12 @@ Public Class clRenderer
                     re = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                     br = New SolidBrush(CostantiColori.VERDE_SCURO)
                     g.FillRectangle(br, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                    br.Dispose()
 
                     pe = New Pen(CostantiColori.VERDE_SCURO)
                     re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                     g.DrawRectangle(pe, re)
+                    pe.Dispose()
                 End If
             End If
         End Sub
@@ -149,6 +156,7 @@ Public Class clRenderer
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
             ' The gradient runs from VERDE_SCURO at the top to white at the bottom. A zero
             ' width or height makes the brush constructor throw.
@@ -156,10 +164,12 @@ Public Class clRenderer
                 re = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                 g2 = New LinearGradientBrush(re, CostantiColori.VERDE_SCURO, Color.White, LinearGradientMode.Vertical)
                 g.FillRectangle(g2, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                g2.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
         End Sub
 
@@ -180,6 +190,7 @@ Public Class clRenderer
             If e.Item.Selected Then
                 br = New SolidBrush(CostantiColori.VERDE_CHIARO)
                 g.FillRectangle(br, 0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
+                br.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
@@ -193,6 +204,7 @@ Public Class clRenderer
                 re = New Rectangle(CInt(x), 0, 10, 21)
 
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
                 Dim i As Icon
                 i = My.Resources.freccettina
                 ' The icon is drawn 3 px left of the arrow box edge and 3 px down.
@@ -205,6 +217,7 @@ Public Class clRenderer
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
                 g2 = New LinearGradientBrush(re, CostantiColori.VERDE_SCURO, Color.White, LinearGradientMode.Vertical)
                 g.FillRectangle(g2, 0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
+                g2.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
@@ -215,10 +228,12 @@ Public Class clRenderer
                 re = New Rectangle(CInt(x), 0, 10, 21)
                 g2 = New LinearGradientBrush(re, CostantiColori.VERDE_SCURO, Color.White, LinearGradientMode.Vertical)
                 g.FillRectangle(g2, x, 0, 10, 21)
+                g2.Dispose()
 
                 re = New Rectangle(CInt(x), 0, 10, 21)
 
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
                 Dim i As Icon
                 i = My.Resources.freccettina
                 g.DrawIcon(i, CInt(x - 3), 3)
@@ -232,10 +247,12 @@ Public Class clRenderer
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
                 g2 = New LinearGradientBrush(re, Color.White, CostantiColori.VERDE_SCURO, LinearGradientMode.Vertical)
                 g.FillRectangle(g2, 0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
+                g2.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 11, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
         End Sub
 
@@ -255,6 +272,7 @@ Public Class clRenderer
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
 
             If e.Item.Pressed Then
@@ -263,10 +281,12 @@ Public Class clRenderer
                 Dim g2 As LinearGradientBrush
                 g2 = New LinearGradientBrush(re, CostantiColori.VERDE_SCURO, Color.White, LinearGradientMode.Vertical)
                 g.FillRectangle(g2, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                g2.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
             ' The cast throws InvalidCastException if the item is not a ToolStripMenuItem.
             Dim tsp As ToolStripMenuItem
@@ -278,10 +298,12 @@ Public Class clRenderer
                 Dim g2 As LinearGradientBrush
                 g2 = New LinearGradientBrush(re, Color.White, CostantiColori.VERDE_SCURO, LinearGradientMode.Vertical)
                 g.FillRectangle(g2, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                g2.Dispose()
 
                 pe = New Pen(CostantiColori.VERDE_SCURO)
                 re = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pe, re)
+                pe.Dispose()
             End If
 
         End Sub

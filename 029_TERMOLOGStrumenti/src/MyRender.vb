@@ -83,6 +83,7 @@ Public Class MyRendererToolbarPiatta
             ' 1 pixels. For a 40×24 item it runs from (0,0) to (39,23) and stays inside.
             r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
             g.DrawRectangle(pen, r)
+            pen.Dispose()
 
         End If
 
@@ -93,10 +94,12 @@ Public Class MyRendererToolbarPiatta
             r = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
             Dim lgBrush As SolidBrush = New SolidBrush(CostantiColori.VERDE_SCURO)
             g.FillRectangle(lgBrush, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+            lgBrush.Dispose()
 
             pen = New Pen(CostantiColori.VERDE_SCURO)
             r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
             g.DrawRectangle(pen, r)
+            pen.Dispose()
 
         End If
 
@@ -108,10 +111,12 @@ Public Class MyRendererToolbarPiatta
                 r = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                 Dim lgBrush1 As SolidBrush = New SolidBrush(CostantiColori.VERDE_SCURO)
                 g.FillRectangle(lgBrush1, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                lgBrush1.Dispose()
 
                 pen = New Pen(CostantiColori.VERDE_SCURO)
                 r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pen, r)
+                pen.Dispose()
 
             End If
 
@@ -124,10 +129,12 @@ Public Class MyRendererToolbarPiatta
                 r = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                 Dim lgBrush1 As SolidBrush = New SolidBrush(CostantiColori.VERDE_SCURO)
                 g.FillRectangle(lgBrush1, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                lgBrush1.Dispose()
 
                 pen = New Pen(CostantiColori.VERDE_SCURO)
                 r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pen, r)
+                pen.Dispose()
 
             End If
 
@@ -326,6 +333,7 @@ Public Class MyRendererToolbarPiattaSenzaRiquadro
             pen = New Pen(CostantiColori.VERDE_SCURO)
             r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
             g.DrawRectangle(pen, r)
+            pen.Dispose()
 
         End If
 
@@ -334,10 +342,12 @@ Public Class MyRendererToolbarPiattaSenzaRiquadro
             r = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
             Dim lgBrush As SolidBrush = New SolidBrush(CostantiColori.VERDE_SCURO)
             g.FillRectangle(lgBrush, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+            lgBrush.Dispose()
 
             pen = New Pen(CostantiColori.VERDE_SCURO)
             r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
             g.DrawRectangle(pen, r)
+            pen.Dispose()
 
         End If
 
@@ -348,10 +358,12 @@ Public Class MyRendererToolbarPiattaSenzaRiquadro
                 r = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                 Dim lgBrush1 As SolidBrush = New SolidBrush(CostantiColori.VERDE_SCURO)
                 g.FillRectangle(lgBrush1, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                lgBrush1.Dispose()
 
                 pen = New Pen(CostantiColori.VERDE_SCURO)
                 r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pen, r)
+                pen.Dispose()
 
             End If
 
@@ -363,10 +375,12 @@ Public Class MyRendererToolbarPiattaSenzaRiquadro
                 r = New Rectangle(0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
                 Dim lgBrush1 As SolidBrush = New SolidBrush(CostantiColori.VERDE_SCURO)
                 g.FillRectangle(lgBrush1, 0, 0, e.Item.Bounds.Width, e.Item.Bounds.Height)
+                lgBrush1.Dispose()
 
                 pen = New Pen(CostantiColori.VERDE_SCURO)
                 r = New Rectangle(0, 0, e.Item.Bounds.Width - 1, e.Item.Bounds.Height - 1)
                 g.DrawRectangle(pen, r)
+                pen.Dispose()
 
             End If
 
