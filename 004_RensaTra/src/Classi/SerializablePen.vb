@@ -19,9 +19,12 @@ Public Property Color() As SerializableColor
             Color = New SerializableColor(p.Color)
         End Get
         Set(ByVal Value As SerializableColor)
-            ' The new pen keeps only the colour and the width; caps and dash style return to their
-            ' defaults.
-            p = New Pen(Value, p.Width)
+            ' The new pen keeps the width, caps and dash style of the previous pen.
+            Dim n As New Pen(Value, p.Width)
+            n.EndCap = p.EndCap
+            n.StartCap = p.StartCap
+            n.DashStyle = p.DashStyle
+            p = n
         End Set
     End Property
     <Xml.Serialization.XmlAttribute("w")> _
