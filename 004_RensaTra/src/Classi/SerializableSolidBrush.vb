@@ -5,7 +5,7 @@ Namespace Classi
 Public Class SerializableSolidBrush
     Private b As SolidBrush
     Public Sub New()
-        b = Brushes.Black
+        b = New SolidBrush(Global.System.Drawing.Color.Black)
     End Sub
     Public Sub New(ByVal _Original As SolidBrush)
         b = _Original
@@ -18,7 +18,7 @@ Public Class SerializableSolidBrush
         End Get
         Set(ByVal Value As SerializableColor)
             ' Changes the wrapped brush in place, so a brush passed to the constructor changes
-            ' too. The default Brushes.Black cannot be changed.
+            ' too. The default brush is a new black brush of its own.
             b.Color = Value
         End Set
     End Property
