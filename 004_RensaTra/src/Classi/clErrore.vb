@@ -39,11 +39,11 @@ Public Class clErrore
     ''' Equality compares only Text; Tipo, Link and Tag are ignored.
     ''' </summary>
     Public Shared Operator =(ByVal err1 As clErrore, ByVal err2 As clErrore) As Boolean
-        Return err1.Text.Equals(err2.Text)
+        Return String.Equals(err1.Text, err2.Text)
     End Operator
 
     Public Shared Operator <>(ByVal err1 As clErrore, ByVal err2 As clErrore) As Boolean
-        Return Not err1.Text.Equals(err2.Text)
+        Return Not String.Equals(err1.Text, err2.Text)
     End Operator
 
     Public Shared Widening Operator CType(ByVal errore As String) As clErrore
@@ -53,8 +53,20 @@ Public Class clErrore
 
     Public Sub ReadXml(reader As Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
         On Error GoTo errore
-        ' Only an err element is read; on any other node the reader is left where it is. The
+        ' Only an err element is read; a wrapper element around it is entered first and closed
+        ' afterwards. The
         ' attributes must be taken before ReadStartElement moves the reader past the start tag.
+        Dim wrapped As Boolean = False
+        reader.MoveToContent()
+        If reader.Name <> "err" AndAlso reader.NodeType = Xml.XmlNodeType.Element Then
+            If reader.IsEmptyElement Then
+                reader.Read()
+                Exit Sub
+            End If
+            reader.ReadStartElement()
+            reader.MoveToContent()
+            wrapped = True
+        End If
         If reader.Name = "err" Then
             Me.Text = reader.GetAttribute("txt")
             Me.Tipo = reader.GetAttribute("t")
@@ -64,6 +76,10 @@ Public Class clErrore
             ' An empty element such as <err/> has no end tag, so only a non-empty one is closed
             ' here.
             If reader.Name = "err" AndAlso reader.NodeType = Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
+        End If
+        If wrapped Then
+            reader.MoveToContent()
+            If reader.NodeType = Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
         End If
 
         Exit Sub
