@@ -159,6 +159,22 @@ Public Class RensaTraTests
         End Using
     End Sub
 
+    ' Un controllo aggiunto mentre il listener è sospeso va seguito anche dopo AttivaListener.
+    <Fact> Sub DataChangeListener_segue_i_controlli_aggiunti_durante_la_sospensione()
+        Using f As New Form(), l As New DataChangeListener()
+            Dim p As New Panel()
+            f.Controls.Add(p)
+            p.Controls.Add(New CheckBox())
+            l.RegistraControllo(f)
+            l.SospendiListener()
+            Dim chk As New CheckBox()
+            p.Controls.Add(chk)
+            l.AttivaListener()
+            chk.Checked = True
+            Assert.True(l.IsDataChanged)
+        End Using
+    End Sub
+
     <Fact> Sub ctrErrori_mostra_una_riga_per_errore()
         Using c As New ctrErrori()
             c.SettaErrori({New clErrore("manca il comune"), "manca la data"}, True)

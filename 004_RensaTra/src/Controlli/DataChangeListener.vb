@@ -40,8 +40,8 @@ Public Class DataChangeListener
 	End Property
 
 	''' <summary>
-	''' While True, change events and controls added to watched containers are ignored, but removals
-	''' are still processed.
+	''' While True, change events are ignored, but controls added to watched containers are still
+	''' hooked and removals are still processed.
 	''' </summary>
 	Private _sospeso As Boolean = False
 	''' <summary>
@@ -218,10 +218,8 @@ Public Class DataChangeListener
 			Exit Sub
 		End If
 
-		' Only the root's own entry is removed here. Modified descendants stay in the list.
-		If _controlliModificati.Contains(Controllo) Then
-			_controlliModificati.Remove(Controllo)
-		End If
+		' The root and its modified descendants are forgotten.
+		_controlliModificati.RemoveAll(Function(c) c Is Controllo OrElse Controllo.Contains(c))
 
 		_controlliRegistrati.Remove(Controllo)
 		RegistraEventi(Controllo, False)
@@ -266,11 +264,7 @@ Public Class DataChangeListener
 	''' <param name="sender">Il contenitore del controllo</param>
 	''' <param name="e">Controllo aggiunto</param>
 	Private Sub ControlloAggiunto(ByVal sender As Object, ByVal e As ControlEventArgs)
-		' A control added while suspended stays unhooked after AttivaListener.
-		If IsSospeso Then
-			Exit Sub
-		End If
-
+		' A control added while suspended is hooked too; its changes are ignored until AttivaListener.
 		RegistraEventi(e.Control, True)
 	End Sub
 
@@ -285,9 +279,9 @@ Public Class DataChangeListener
 			Exit Sub
 		End If
 
-		' The removed control is both unhooked and forgotten, so IsDataChanged can turn false.
-		If _controlliModificati IsNot Nothing AndAlso _controlliModificati.Contains(e.Control) Then
-			_controlliModificati.Remove(e.Control)
+		' The removed control and its descendants are both unhooked and forgotten, so IsDataChanged can turn false.
+		If _controlliModificati IsNot Nothing Then
+			_controlliModificati.RemoveAll(Function(c) c Is e.Control OrElse e.Control.Contains(c))
 		End If
 
 		RegistraEventi(e.Control, False)
@@ -314,6 +308,15 @@ Public Class DataChangeListener
 		' Leaf controls are hooked by type. A failure on one leaf is logged and the recursion
 		' carries on with the others.
 		If Controllo.Controls.Count = 0 Then
+			' Un contenitore vuoto può ricevere controlli in seguito.
+			If Registra Then
+				AddHandler Controllo.ControlAdded, AddressOf Me.ControlloAggiunto
+				AddHandler Controllo.ControlRemoved, AddressOf Me.ControlloRimosso
+			Else
+				RemoveHandler Controllo.ControlAdded, AddressOf Me.ControlloAggiunto
+				RemoveHandler Controllo.ControlRemoved, AddressOf Me.ControlloRimosso
+			End If
+
 			Try
 				' I controlli 'figlio' gestiscono gli eventi del controllo padre
 				If TypeOf Controllo Is TextBox Then
