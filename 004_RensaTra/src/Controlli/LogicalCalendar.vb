@@ -63,6 +63,7 @@ Public Class LogicalCalendar
 		End Get
 		Set(ByVal value As Boolean)
 			_HideYear = value
+			LabelMese.Text = MonthName(Me.SelectionStart.Month, False)
 			LabelMese.Visible = _HideYear
 		End Set
 	End Property
@@ -85,7 +86,6 @@ Public Class LogicalCalendar
 		Me.Controls.Add(LabelMese)
 
 		LabelMese.Anchor = AnchorStyles.Top Or
-						   AnchorStyles.Bottom Or
 						   AnchorStyles.Left Or
 						   AnchorStyles.Right
 
@@ -97,8 +97,8 @@ Public Class LogicalCalendar
 
 		MyBase.OnDateChanged(drevent)
 
-		' Full month name of SelectionStart in the current culture. It stays empty until the first
-		' date change.
+		' Full month name of SelectionStart in the current culture. It is also set when
+		' NascondiAnno changes.
 		LabelMese.Text = MonthName(Me.SelectionStart.Month, False)
 	End Sub
 
