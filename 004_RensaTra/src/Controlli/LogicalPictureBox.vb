@@ -120,10 +120,10 @@ Public Class LogicalPictureBox
                     _immagine.Save(_pathImmagine, ImageFormat.Jpeg)
                 End If
 
-                ' The UI thread blocks until the editor process exits, then the saved file is
-                ' reloaded.
+                ' The UI thread blocks until the editor process exits, when a new one is started,
+                ' then the saved file is reloaded.
                 Dim Prg As Process = Process.Start(_pathImmagine)
-                Prg.WaitForExit()
+                If Prg IsNot Nothing Then Prg.WaitForExit()
 
                 ' Reloading takes the path overload, so the temporary file stays as _pathImmagine
                 ' for later edits.
