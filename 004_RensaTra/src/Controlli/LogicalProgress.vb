@@ -102,7 +102,7 @@ Public Class LogicalProgress
                 Else
 
                     'Calcolo la percentuale
-                    Text = String.Concat(((Value * 100) / MyBase.Maximum).ToString("N0"), " %")
+                    Text = String.Concat(((CLng(Value) * 100) / MyBase.Maximum).ToString("N0"), " %")
 
                 End If
                 ' With bytes, Value and Maximum are the bytes done and to do, shown in KB.
@@ -211,8 +211,9 @@ Public Class LogicalProgress
         Set(ByVal value As Integer)
 
             If Me.InvokeRequired Then
-                Dim d As New SetValueCallback(AddressOf SetValue)
+                Dim d As New SetValueCallback(Sub(v As Integer) Me.Value = v)
                 Invoke(d, New Object() {value})
+                Return
             Else
                 SetValue(value)
             End If
