@@ -103,10 +103,25 @@ Public Class RensaTraTests
     <InlineData(TipoArrotondamento.Matematico, 0, 2.5, 2.0)>
     <InlineData(TipoArrotondamento.Automatico, 2, 0.125, 0.12)>
     <InlineData(TipoArrotondamento.Nessuno, 2, 1.5, 1.5)>
+    <InlineData(TipoArrotondamento.Difetto, 2, 1.1, 1.1)>
+    <InlineData(TipoArrotondamento.Eccesso, 2, 0.29, 0.29)>
     Sub LogicalTextBox_regole_di_arrotondamento(tipo As TipoArrotondamento, decimali As Integer, valore As Double, atteso As Double)
         Dim t = TestoNumerico(tipo, decimali)
         t.Value = valore
         Assert.Equal(atteso, CDbl(t.Value), 9)
+    End Sub
+
+    ' Un valore già esatto ai decimali richiesti non perde né guadagna un centesimo.
+    <Theory>
+    <InlineData(TipoArrotondamento.Difetto, 0.29)>
+    <InlineData(TipoArrotondamento.Eccesso, 1.1)>
+    Sub LogicalTextBoxEx_valore_esatto_resta_uguale(tipo As TipoArrotondamento, valore As Double)
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("it-IT")
+        Using t As New LogicalTextBoxEx With {.TipoInputTestuale = TipoInputTesto.Numerico, .StileNumerico = StileTestoNumerico.Normale,
+                                              .NumeroDecimali = 2, .TipoArrotondamento = tipo}
+            t.Value = valore
+            Assert.Equal(valore, CDbl(t.Value), 9)
+        End Using
     End Sub
 
     <Fact> Sub LogicalMsgBox_si_apre_e_OK_chiude()

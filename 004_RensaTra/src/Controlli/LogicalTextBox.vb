@@ -822,7 +822,7 @@ Namespace Controlli
         ''' gives -1.24. Values already exact stay unchanged.
         ''' </summary>
         Private Function ArrotondaDifetto(ByVal valore As Double, ByVal nrDecimali As Integer) As Double
-            Dim Front As Double = valore * (10 ^ nrDecimali)
+            Dim Front As Double = Math.Round(valore * (10 ^ nrDecimali), 5)
             If Math.Sign(Front) > 0 Then
                 Front = Math.Ceiling(Front)
             Else
@@ -837,7 +837,7 @@ Namespace Controlli
         ''' gives -1.23.
         ''' </summary>
         Private Function ArrotondaEccesso(ByVal valore As Double, ByVal nrDecimali As Integer) As Double
-            Dim Front As Double = valore * (10 ^ nrDecimali)
+            Dim Front As Double = Math.Round(valore * (10 ^ nrDecimali), 5)
             If Math.Sign(Front) > 0 Then
                 Front = Math.Floor(Front)
             Else

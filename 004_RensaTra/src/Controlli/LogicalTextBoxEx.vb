@@ -722,7 +722,7 @@ Public Class LogicalTextBoxEx
     ''' Truncates toward zero: at 2 decimals -1.239 gives -1.23.
     ''' </summary>
     Private Function ArrotondaDifetto(ByVal valore As Double, ByVal nrDecimali As Integer) As Double
-        Dim arrotondato As Double = valore * (10 ^ nrDecimali)
+        Dim arrotondato As Double = Math.Round(valore * (10 ^ nrDecimali), 5)
         If Math.Sign(arrotondato) > 0 Then
             arrotondato = Math.Floor(arrotondato)
         Else
@@ -737,7 +737,7 @@ Public Class LogicalTextBoxEx
     ''' Rounds away from zero: at 2 decimals 1.231 gives 1.24 and -1.231 gives -1.24.
     ''' </summary>
     Private Function ArrotondaEccesso(ByVal valore As Double, ByVal nrDecimali As Integer) As Double
-        Dim arrotondato As Double = valore * (10 ^ nrDecimali)
+        Dim arrotondato As Double = Math.Round(valore * (10 ^ nrDecimali), 5)
         If Math.Sign(arrotondato) > 0 Then
             arrotondato = Math.Ceiling(arrotondato)
         Else
