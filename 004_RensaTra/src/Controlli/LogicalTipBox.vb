@@ -15,6 +15,7 @@ Public Class LogicalTipBox
     ''' Values only take effect on the next ShowMsgTip; _reload makes that call read the code again.
     ''' </summary>
     Public Sub SetMsgTip(ByVal fileName As String, ByVal codice As String, ByVal cartellaImmagini As String)
+        If fileName <> Me._xls OrElse cartellaImmagini <> Me._folderImmagini Then Me._tipHandler = Nothing
         Me._xls = fileName
         Me._codice = codice
         Me._folderImmagini = cartellaImmagini
@@ -23,7 +24,7 @@ Public Class LogicalTipBox
 
     Public Sub ShowMsgTip()
 
-        On Error Resume Next
+        Try
         ' With no file or no code, an information box is shown and no tip handler is created.
         If String.IsNullOrEmpty(Me._xls) OrElse String.IsNullOrEmpty(Me._codice) Then
             MsgBox(My.Resources.Nessun_suggerimento_disponibil0, MsgBoxStyle.Information, My.Resources.Attenzione0)
@@ -39,6 +40,9 @@ Public Class LogicalTipBox
             End If
             Me._tipHandler.ShowTip()
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+        End Try
 
     End Sub
 
