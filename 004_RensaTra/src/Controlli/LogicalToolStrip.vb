@@ -24,7 +24,7 @@ Public Class LogicalToolStrip
 
         For Each i As ToolStripItem In Me.Items
             If i.Visible AndAlso i IsNot Me.txtRicerca Then
-                w -= (i.Width - i.Margin.Horizontal)
+                w -= (i.Width + i.Margin.Horizontal)
             End If
         Next
         ' If no width is left, the box keeps its current width.
