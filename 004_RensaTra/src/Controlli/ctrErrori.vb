@@ -37,14 +37,18 @@ Public Class ctrErrori
 
 	Public Sub SettaErrori(ByVal errori As IEnumerable(Of Object), mostraicone As Boolean)
 
-		On Error Resume Next
 		' Handlers come off before Clear, so rows being thrown away can no longer raise
 		' ErroreClick.
+		Dim vecchi(tblErrore.Controls.Count - 1) As Control
+		tblErrore.Controls.CopyTo(vecchi, 0)
 		For Each Ctr As ctrErrore In tblErrore.Controls
 			RemoveHandler Ctr.Click, AddressOf Me.ctrErrore_Click
 		Next
 
 		tblErrore.Controls.Clear()
+		For Each c As Control In vecchi
+			c.Dispose()
+		Next
 		tblErrore.RowCount = 0
 
 		' Nothing or an empty list leaves the panel with no rows. A clErrore item is passed as is;
