@@ -10,9 +10,8 @@ Public Module Convertitore
     ''' <summary> Copia una classe in un'altra basandosi sui nomi delle properties</summary>
     Sub CopiaProperty(ByVal origine As Object, ByRef destinazione As Object, ByVal esclusioni() As String)
         If origine Is Nothing OrElse destinazione Is Nothing Then Exit Sub
-        ' An exception while reading a source property ends the copy, and properties already
-        ' copied keep their new values. Errors inside SetProperty are caught there and do not stop
-        ' the loop.
+        ' An exception while reading a source property skips that property and the copy goes on.
+        ' Errors inside SetProperty are caught there and do not stop the loop.
         Try
             ' ricopia proprietà base
             For Each p As PropertyInfo In origine.GetType.GetProperties
@@ -24,7 +23,13 @@ Public Module Convertitore
                 End If
                 ' The target property is looked up ignoring case. Targets that are missing or
                 ' read-only are skipped by SetProperty.
-                If p.CanRead Then SetProperty(destinazione, p.Name, p.GetValue(origine))
+                If p.CanRead Then
+                    Try
+                        SetProperty(destinazione, p.Name, p.GetValue(origine))
+                    Catch exProp As Exception
+                        Console.WriteLine(exProp.Message)
+                    End Try
+                End If
             Next
         Catch ex As Exception
             Console.WriteLine(ex.Message)
@@ -241,7 +246,7 @@ Public Module Convertitore
     Function ColoreToHEX(color As Color) As String
         ' ToArgb in hex is AARRGGBB, and Substring(2) drops the alpha. Opaque Color.Red gives
         ' "#FF0000".
-        Return "#" & Hex(color.ToArgb).Substring(2)
+        Return "#" & color.ToArgb.ToString("X8").Substring(2)
     End Function
 
     ''' <summary> sostituisce il carattere apice ' con l'apice inglese ` (devo usare il carattere UNICODE &H60)</summary>
