@@ -70,6 +70,15 @@ Public Class RensaTraTests
         Assert.Equal("AA", Excel.CSVReader.GetColumnName(27))
     End Sub
 
+    ' Un'intestazione con un nome ripetuto non deve far perdere le righe.
+    <Fact> Sub CSVReader_intestazione_con_nome_ripetuto()
+        Dim f = Temp(".csv")
+        File.WriteAllText(f, "nome;nome;valore" & vbLf & "a;b;1" & vbLf)
+        Dim t = Excel.CSVReader.CSV_toTable(f, True, ";")
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("1", t.Rows(0)("valore"))
+    End Sub
+
     <Fact> Sub Excel_e_TipHandler_leggono_il_foglio_dei_tip()
         Dim dt As New DataTable("tip")
         For Each c In {"codice", "titolo", "descrizione", "approfondimento", "link", "immagine"}

@@ -23,7 +23,8 @@ Partial Public Class CSVReader
                 If header Then
                     riga = parser.ReadFields()
                     For Each col In riga
-                        table.Columns.Add(col)
+                        ' A repeated name gets a default one, so the fields keep their places.
+                        If table.Columns.Contains(col) AndAlso table.Columns(col).ColumnName = col Then table.Columns.Add() Else table.Columns.Add(col)
                     Next
                 End If
                 ' carico le righe dal file
@@ -68,6 +69,9 @@ Partial Public Class CSVReader
             tbl.TableName = tab
         Catch ex As Exception
         Finally
+            grid.Dispose()
+            Dim converter As IDisposable = TryCast(CObj(gridExcelConverterControl), IDisposable)
+            If converter IsNot Nothing Then converter.Dispose()
             grid = Nothing
             gridExcelConverterControl = Nothing
         End Try
@@ -87,6 +91,7 @@ Partial Public Class CSVReader
         ' legge prima riga e crea le colonne
         For i = 1 To grid.ColCount
             table.Columns.Add(grid.Item(h, i).Text)
+            If table.Columns.Count < i Then table.Columns.Add()
         Next
         ' legge una alla volta le righe e crea le corrispondenti righe
         ' in Excel le righe sono indicizzate a 1, mentre in XRJ a 0
@@ -106,8 +111,9 @@ Partial Public Class CSVReader
     Shared Sub Table_toExcel(dt As DataTable, xls As String, header As Boolean)
         ' Errors only go to Trace, so the caller cannot tell whether the save failed.
         Try
-            ' cancello il file se esistente
-            If File.Exists(xls) Then File.Delete(xls)
+            ' scrivo prima su un file temporaneo, cancellandolo se esistente
+            Dim tmp As String = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(xls)), "~" & Path.GetFileName(xls))
+            If File.Exists(tmp) Then File.Delete(tmp)
             ' importo tutto nel file Excel
             Using engine As Syncfusion.XlsIO.ExcelEngine = New Syncfusion.XlsIO.ExcelEngine()
                 Dim workbook As Syncfusion.XlsIO.IWorkbook = engine.Excel.Workbooks.Create(1)
@@ -115,10 +121,12 @@ Partial Public Class CSVReader
                 ' The sheet takes the table name. Excel_toTable sets it from its tab argument.
                 worksheet.Name = dt.TableName
                 worksheet.ImportDataTable(dt, header, 1, 1, True)
-                workbook.SaveAs(xls)
+                workbook.SaveAs(tmp)
                 worksheet = Nothing
                 workbook = Nothing
             End Using
+            File.Copy(tmp, xls, True)
+            File.Delete(tmp)
         Catch ex As Exception
             Trace.WriteLine("Excel.Table_toExcel() - " & ex.Message)
         End Try
