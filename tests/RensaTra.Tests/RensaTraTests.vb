@@ -236,7 +236,7 @@ Public Class RensaTraTests
             Return If(nodo Is Nothing OrElse Not TypeOf nodo.Tag Is Integer, -1, CInt(nodo.Tag))
         End Function
         Sub Scegli(percorso As String)
-            TreeRicerca.SelectedNode = TreeRicerca.FindNodeByName(percorso & "\")
+            TreeRicerca.SelectedNode = TreeRicerca.FindNodeByName(percorso)
             RaiseEleElementoDoubleClick()
         End Sub
         ReadOnly Property Radici As Integer

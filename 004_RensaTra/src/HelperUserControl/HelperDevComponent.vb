@@ -171,7 +171,7 @@ Public Module HelperDevComponent
         ' Recursion ends one level past the last label. There it returns Nothing, which makes the
         ' caller return its own node. At each level the key covers the labels up to that level, so
         ' existing branches are reused rather than duplicated.
-        Dim etichetteRicerca(indice + 1) As String
+        Dim etichetteRicerca(indice) As String
         Array.Copy(percorso, etichetteRicerca, indice + 1)
         Dim keyNodo As String = String.Join("\", etichetteRicerca)
         Dim nodiRadice() As Node = collection.Find(keyNodo, True)

@@ -149,7 +149,7 @@ Public Class UcParagrafi
     Private Function CreaNodoRicorsivo(ByRef collection As TreeNodeCollection, ByVal percorso As String(), Optional ByVal indice As Integer = 0) As TreeNode
         If indice >= percorso.Length Then Return Nothing
 
-        Dim p_parent(indice + 1) As String
+        Dim p_parent(indice) As String
         Array.Copy(percorso, p_parent, indice + 1)
         Dim chiave_nodo As String = String.Join("\", p_parent)
         Dim NodeES As TreeNode() = collection.Find(chiave_nodo, True)
