@@ -145,11 +145,20 @@ Public Module HelperTextBox
         If String.IsNullOrEmpty(s) OrElse f Is Nothing OrElse f.Size <= 0 Then Return 0
 
         ' create dummy graphics if it doesn't exist
-        If g Is Nothing Then g = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As Bitmap = Nothing
+        If g Is Nothing Then
+            bmp = New Bitmap(1, 1)
+            g = Graphics.FromImage(bmp)
+        End If
 
         ' CInt rounds to the nearest integer with ties to even. For example, 42.5 becomes 42 and
         ' 42.6 becomes 43. MeasureString adds some padding to the width.
-        Return CInt(g.MeasureString(s, f).Width)
+        Dim nWidth As Integer = CInt(g.MeasureString(s, f).Width)
+        If bmp IsNot Nothing Then
+            g.Dispose()
+            bmp.Dispose()
+        End If
+        Return nWidth
     End Function
 #End Region
 
@@ -172,7 +181,11 @@ Public Module HelperTextBox
         If String.IsNullOrEmpty(s) OrElse f Is Nothing OrElse f.Size <= 0 Then Return 0
 
         ' create dummy graphics if it doesn't exist
-        If g Is Nothing Then g = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As Bitmap = Nothing
+        If g Is Nothing Then
+            bmp = New Bitmap(1, 1)
+            g = Graphics.FromImage(bmp)
+        End If
 
         Dim nHeight As Integer
         ' A positive maxWidth wraps the text to that width. Zero or less measures each line break
@@ -185,6 +198,10 @@ Public Module HelperTextBox
             nHeight = CInt(g.MeasureString(s, f).Height)
         End If
 
+        If bmp IsNot Nothing Then
+            g.Dispose()
+            bmp.Dispose()
+        End If
         Return nHeight
     End Function
 #End Region
@@ -209,12 +226,20 @@ Public Module HelperTextBox
         If area.IsEmpty Then Return 0
 
         ' create dummy graphics if it doesn't exist
-        If g Is Nothing Then g = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As Bitmap = Nothing
+        If g Is Nothing Then
+            bmp = New Bitmap(1, 1)
+            g = Graphics.FromImage(bmp)
+        End If
         Dim lines As Integer = 0
         ' linesFilled counts only the lines that fit inside area. Text taller than the area
         ' therefore reports no more lines than its height allows.
         g.MeasureString(s, f, area, StringFormat.GenericDefault, Nothing, lines)
 
+        If bmp IsNot Nothing Then
+            g.Dispose()
+            bmp.Dispose()
+        End If
         Return lines
 
     End Function
@@ -244,7 +269,11 @@ Public Module HelperTextBox
         If f Is Nothing OrElse f.Size <= 0 OrElse width <= 0 Then Return String.Empty
 
         ' create dummy graphics if it doesn't exist
-        If g Is Nothing Then g = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As Bitmap = Nothing
+        If g Is Nothing Then
+            bmp = New Bitmap(1, 1)
+            g = Graphics.FromImage(bmp)
+        End If
 
         '' stringa risultante
         Dim result As String = s.Trim
@@ -260,6 +289,10 @@ Public Module HelperTextBox
 
         ' The input is trimmed even when nothing is cut. Characters are dropped one per
         ' measurement from the end, so the cost grows with the overflow.
+        If bmp IsNot Nothing Then
+            g.Dispose()
+            bmp.Dispose()
+        End If
         Return result
     End Function
 #End Region
@@ -288,7 +321,11 @@ Public Module HelperTextBox
         If lines <= 0 Then Return String.Empty
 
         ' create dummy graphics if it doesn't exist
-        If g Is Nothing Then g = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As Bitmap = Nothing
+        If g Is Nothing Then
+            bmp = New Bitmap(1, 1)
+            g = Graphics.FromImage(bmp)
+        End If
 
         '' stringa risultante
         Dim result As String = s.Trim
@@ -302,6 +339,10 @@ Public Module HelperTextBox
             If result.Length = 0 Then Exit While
         End While
 
+        If bmp IsNot Nothing Then
+            g.Dispose()
+            bmp.Dispose()
+        End If
         Return result
     End Function
 
