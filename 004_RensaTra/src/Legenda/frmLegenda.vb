@@ -6,6 +6,7 @@ Namespace Legenda
 ''' </summary>
 Public Class frmLegenda
     Private legendaCorrente As Legenda
+    Private fontSimbolo As Font
     Sub New(legenda As Legenda)
 
         ' Chiamata richiesta da Progettazione Windows Form.
@@ -42,7 +43,8 @@ Public Class frmLegenda
         On Error Resume Next
         Dim simbolo As New Label
         simbolo.Text = voce.Simbolo
-        simbolo.Font = New Font(Me.Font, FontStyle.Bold)
+        If fontSimbolo Is Nothing Then fontSimbolo = New Font(Me.Font, FontStyle.Bold)
+        simbolo.Font = fontSimbolo
         simbolo.AutoSize = True
         simbolo.Margin = New Padding(3)
         tblLegenda.Controls.Add(simbolo, 0, row)
@@ -78,6 +80,10 @@ Public Class frmLegenda
 
         tblLegenda.Location = New Point(0, 0)
         tblLegenda.Refresh()
+    End Sub
+
+    Private Sub frmLegenda_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If fontSimbolo IsNot Nothing Then fontSimbolo.Dispose()
     End Sub
 
 
