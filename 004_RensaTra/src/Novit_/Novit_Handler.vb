@@ -90,8 +90,8 @@ Public Class NovitàHandler
         ' scelgo la lingua... utilizzo quella corrente!
         Dim popupNovità As novitàPopup
         Dim p As Popup
-        ' Only the exact name "en" picks English; "en-US" gets the Italian texts.
-        Select Case Threading.Thread.CurrentThread.CurrentUICulture.Name
+        ' Any English culture, such as "en" or "en-US", picks English; others get the Italian texts.
+        Select Case Threading.Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName
             Case "en"
                 popupNovità = New novitàPopup(Titolo_Inglese, Testo_Inglese, link)
             Case Else
