@@ -180,6 +180,7 @@ Public Class UcParagrafi
     Private Sub SetDescrizione(ByVal data As Date, ByVal descrizione As String, ByVal link As String)
         txtDescrizione.Lines = {"", data.ToShortDateString, "", descrizione, "", TIP_DESCRIZIONE, Nothing}
         ToolTip.SetToolTip(txtDescrizione, String.Format(TOOLTIP_DESCRIZIONE, link))
+        ToolTip.Active = True
     End Sub
 
     Private Function GetNextID() As Integer
