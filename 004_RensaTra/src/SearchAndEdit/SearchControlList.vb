@@ -31,12 +31,15 @@ Public Class SearchControlList
         Me.ListRicerca.Items.Clear()
 
         Me.ListRicerca.BeginUpdate()
+        Try
         RicercaItem(Me.ListRicerca.Items, campoRicerca, mostraPreferiti, ordineIndex)
         ' Only when there are results, since index 0 does not exist on an empty list.
         If Me.ListRicerca.Items.Count > 0 Then Me.ListRicerca.EnsureVisible(0)
+        Finally
         Me.ListRicerca.EndUpdate()
 
         Me.ListRicerca.Cursor = Cursors.Default
+        End Try
 
     End Sub
 

@@ -70,6 +70,7 @@ Public Class SearchControlTree
 
         TreeRicerca.Nodes.Clear()
         TreeRicerca.BeginUpdate()
+        Try
 
         Me.RicercaNodi(TreeRicerca.Nodes, campoRicerca, mostraPreferiti, ordineIndex)
 
@@ -93,8 +94,10 @@ Public Class SearchControlTree
             End If
         End If
 
+        Finally
         TreeRicerca.EndUpdate()
         TreeRicerca.Cursor = System.Windows.Forms.Cursors.Default
+        End Try
         Me.PanelFloat.Visible = False
     End Sub
 
