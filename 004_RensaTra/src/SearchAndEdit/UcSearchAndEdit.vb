@@ -322,13 +322,7 @@ Public Class UcSearchAndEdit
         Select Case e.KeyCode
             Case Keys.Back  ''INDIETRO (BACKSPACE)
                 If Me.btnIndietro.Visible AndAlso Me.btnIndietro.Enabled Then
-                    ' Asks before leaving the editor with unsaved changes. Answering No keeps the
-                    ' user in the editor and sends no click.
-                    If Me._mode = Modalita.Modifica AndAlso Me._edit.Modificato Then
-                        If Me.ShowMsgAbbandonaModifiche() = DialogResult.No Then
-                            Exit Sub
-                        End If
-                    End If
+                    ' The click asks, once, before leaving the editor with unsaved changes.
                     '' CYRRE L'EVENTO CLICK DI TOOLBAR_CLICK
                     Me.btnIndietro.RaiseClick(eEventSource.Keyboard)
                 End If
@@ -348,7 +342,7 @@ Public Class UcSearchAndEdit
                         Me.btnModifica.RaiseClick(eEventSource.Keyboard)
                     End If
                 End If
-            Case Keys.Cancel ''ELIMINA (CANC)
+            Case Keys.Delete ''ELIMINA (CANC)
                 If Me.btnElimina.Visible AndAlso Me.btnElimina.Enabled Then
                     '' CYRRE L'EVENTO CLICK DI TOOLBAR_CLICK
                     Me.btnElimina.RaiseClick(eEventSource.Keyboard)
@@ -369,8 +363,10 @@ Public Class UcSearchAndEdit
                 End If
             Case Keys.X ''EXPLORER (ALT+X)
                 If Me.btnImporta.Visible AndAlso Me.btnImporta.Enabled Then
-                    '' CYRRE L'EVENTO CLICK DI TOOLBAR_CLICK
-                    Me.btnImporta.RaiseClick(eEventSource.Keyboard)
+                    If e.Alt Then
+                        '' CYRRE L'EVENTO CLICK DI TOOLBAR_CLICK
+                        Me.btnImporta.RaiseClick(eEventSource.Keyboard)
+                    End If
                 End If
             Case Else
                 RaiseEvent KeyDownShortcut(e)
