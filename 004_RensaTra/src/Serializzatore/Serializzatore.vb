@@ -9,19 +9,21 @@ Public Module Serializzatore
 
     Public Sub Serialize(obj As Object, nomeXml As String)
 
-        On Error Resume Next
+        Dim x As XmlSerializer
+        Dim t As StreamWriter
+        Dim buffer As New MemoryStream
+
+        x = New XmlSerializer(obj.GetType())
+        t = New StreamWriter(buffer)
+
+        x.Serialize(t, obj)
+        t.Flush()
 
         If File.Exists(nomeXml) Then
             File.Delete(nomeXml)
         End If
 
-        Dim x As XmlSerializer
-        Dim t As StreamWriter
-
-        x = New XmlSerializer(obj.GetType())
-        t = New StreamWriter(nomeXml)
-
-        x.Serialize(t, obj)
+        File.WriteAllBytes(nomeXml, buffer.ToArray())
 
         t.Close()
         t = Nothing
