@@ -35,7 +35,7 @@ Public Class TipHandler
 
     Public Sub ReadCodice(cod As String)
 
-        On Error Resume Next
+        On Error GoTo Fallito
 
         ' Clearing first keeps a failed lookup from showing the previous tip's texts.
         ResetDati()
@@ -74,6 +74,10 @@ Public Class TipHandler
         End If
 
         righ = Nothing
+        Exit Sub
+
+Fallito:
+        ResetDati()
 
     End Sub
 
@@ -91,6 +95,7 @@ Public Class TipHandler
     End Sub
 
     Private Sub ResetDati()
+        codice = String.Empty
         titolo = String.Empty
         descrizione = String.Empty
         dettagli = False
