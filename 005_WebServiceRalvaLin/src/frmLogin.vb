@@ -190,14 +190,14 @@ Public Class frmLogin
                                 Optional _CodiceCliente As String = "0") As Boolean
         If Trim(txtUser.Text) = "" Then
             If Not Esterno Then MsgBox("E' necessario inserire l'indirizzo e-mail.", _
-                   MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Attenzione")
+                   MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Attenzione")
             txtUser.Focus()
             Return False
         End If
 
         If Trim(txtPW.Text) = "" Then
             If Not Esterno Then MsgBox("E' necessario inserire la password.", _
-                   MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Attenzione")
+                   MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Attenzione")
             txtPW.Focus()
             Return False
         End If
@@ -649,6 +649,7 @@ Public Class frmLogin
 
         If Not File.Exists(nospam) Then
             Dim Dontaktus = New it.logical.www1.ServiceLogical
+            AggiungiProxy(Dontaktus)
 
             If Dontaktus.haNospam(clWS.Crittografa(txtUser.Text), clWS.Crittografa(txtPW.Text)) Then
 
