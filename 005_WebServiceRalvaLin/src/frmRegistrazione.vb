@@ -64,9 +64,9 @@ Partial Public Class frmRegistrazione
             If InStr(parteC, ".") = 0 Then CorrettaEmail = False
             If Len(parteB) < 1 Then CorrettaEmail = False
 
-            ' Only two adjacent "@" are caught here. The parts above are split at the first "@"
-            ' only.
-            If InStr(ind, "@@") > 0 Then CorrettaEmail = False
+            ' The parts above are split at the first "@" only, so any further "@" after it is
+            ' caught here.
+            If InStr(parteC, "@") > 0 Then CorrettaEmail = False
 
             If InStr(ind, ".@") > 0 Or InStr(ind, "@.") > 0 Or InStr(ind, " ") > 0 Or InStr(ind, "*") _
              > 0 Or InStr(ind, ",") > 0 Or InStr(ind, "?") > 0 Then CorrettaEmail = False

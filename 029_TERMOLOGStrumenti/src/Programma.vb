@@ -283,7 +283,7 @@ Public Class Programma
             If Len(dominio) < 3 Then violazione = True
             If InStr(dominio, ".") = 0 Then violazione = True
             If Len(nome) < 1 Then violazione = True
-            If InStr(email, "@@") > 0 Then violazione = True
+            If InStr(dominio, "@") > 0 Then violazione = True
             If InStr(email, ".@") > 0 Or InStr(email, "@.") > 0 Or InStr(email, " ") > 0 Or InStr(email, "*") > 0 Or InStr(email, ",") > 0 Or InStr(email, "?") > 0 Then violazione = True
             If InStr(email, ";") > 0 Or InStr(email, ":") > 0 Or InStr(email, "#") > 0 Or InStr(email, "'") > 0 Then violazione = True
             If InStr(email, "/") > 0 Or InStr(email, "\") > 0 Or InStr(email, "!") > 0 Or InStr(email, "+") > 0 Or InStr(email, "(") > 0 Then violazione = True
