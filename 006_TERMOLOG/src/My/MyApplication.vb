@@ -50,8 +50,9 @@ Namespace My
                     MsgBox(My.Resources.Attenzione_ho_rilevato_un_prob, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, My.Resources.Attenzione)
                     Dim ss As String = System.Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
                     ss = System.IO.Path.Combine(ss, "Ralvalin")
-                    ' The settings folder is renamed with a ".old" suffix rather than deleted, and
-                    ' the program then exits.
+                    ' The settings folder is renamed with a ".old" suffix rather than deleted
+                    ' (an earlier ".old" folder gives way to it), and the program then exits.
+                    If System.IO.Directory.Exists(ss & ".old") Then System.IO.Directory.Delete(ss & ".old", True)
                     Rename(ss, ss & ".old")
                     e.ExitApplication = True
                 Else
@@ -102,6 +103,7 @@ Namespace My
             If keySubkey Is Nothing Then
                 Return (False)
             Else
+                keySubkey.Close()
                 Return (True)
             End If
         End Function
@@ -239,6 +241,8 @@ Namespace My
                 Dim tipo As Object = keySubkeyOrig.GetValue(ValueName)
                 keySubkeyNew.SetValue(ValueName, tipo)
             Next
+            keySubkeyOrig.Close()
+            keySubkeyNew.Close()
             Return True
         End Function
 

@@ -60,6 +60,7 @@ Partial Class MyApplication
                 MsgBox(My.Resources.Resources.Attenzione_ho_rilevato_un_prob, vbInformation, My.Resources.Resources.Attenzione)
                 Dim folder As String = System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData)
                 folder = System.IO.Path.Combine(folder, "Ralvalin")
+                If System.IO.Directory.Exists(folder + ".old") Then System.IO.Directory.Delete(folder + ".old", True)
                 Rename(folder, folder + ".old")
                 e.ExitApplication = True
             Else
