@@ -124,6 +124,9 @@ Public Class ctrDomandeMain
         Dim listDomande As List(Of Domande) = clDomande.DomandePerIntervento(intervento)
 
         PanelDomande.SuspendLayout()
+        For i As Integer = PanelDomande.Controls.Count - 1 To 0 Step -1
+            If TypeOf PanelDomande.Controls(i) Is Panel Then PanelDomande.Controls(i).Dispose()
+        Next
         PanelDomande.Controls.Clear()
 
         For Each dom In listDomande
@@ -361,9 +364,11 @@ Public Class ctrDomandeMain
         frm.CheckPathExists = True
         If frm.ShowDialog() = DialogResult.OK Then
             clWizardone.DatiWizard.FileName = frm.FileName
+            frm.Dispose()
             Return True
         End If
 
+        frm.Dispose()
         Return False
     End Function
 
