@@ -702,7 +702,7 @@ Public Class ctrPulsantiLaterali
                 vw.Owner = Me.ParentForm()
                 vw.ShowDialog(Me)
 
-                vw = Nothing
+                vw.Dispose()
 
             Case 10, 11
 
@@ -714,6 +714,7 @@ Public Class ctrPulsantiLaterali
                 vw.nomeDB = Strumenti.Programma.Nome_db()
 
                 vw.ShowDialog(Me)
+                vw.Dispose()
 
             Case 9
 
@@ -722,7 +723,7 @@ Public Class ctrPulsantiLaterali
                 g.NuovaSubito = Control.ModifierKeys = Keys.Control Or nuovo
                 g.EsciDopoNuova = EsciSubitoDopo
                 g.ShowDialog(Me)
-                g = Nothing
+                g.Dispose()
 
 
             Case 5
@@ -737,6 +738,7 @@ Public Class ctrPulsantiLaterali
                 vw.nomeDB = Strumenti.Programma.Nome_db()
 
                 vw.ShowDialog(Me)
+                vw.Dispose()
 
             Case Else
 
@@ -748,6 +750,7 @@ Public Class ctrPulsantiLaterali
                 vw.nomeDB = Strumenti.Programma.Nome_db()
 
                 vw.ShowDialog(Me)
+                vw.Dispose()
 
         End Select
 
@@ -765,7 +768,7 @@ Public Class ctrPulsantiLaterali
 
         vw.ShowDialog(Me)
 
-        vw = Nothing
+        vw.Dispose()
 
     End Sub
 
@@ -774,7 +777,7 @@ Public Class ctrPulsantiLaterali
 
         Dim vw As New TERMOLOG.Impianti.frmView(Termolog.Impianti.frmView.E_VIEW.GENERATORI)
         vw.ShowDialog(Me)
-        vw = Nothing
+        vw.Dispose()
     End Sub
 
     Private Sub ArchivioCombustibili_View()
@@ -787,7 +790,7 @@ Public Class ctrPulsantiLaterali
         vw.nomeDB = Strumenti.Programma.Nome_db()
         vw.ShowDialog(Me)
 
-        vw = Nothing
+        vw.Dispose()
 
 
     End Sub
@@ -799,7 +802,7 @@ Public Class ctrPulsantiLaterali
         Dim vw As New Archivi.frmArchivioTestiNew(True, "")
         vw.Owner = Me.ParentForm()
         vw.ShowDialog(Me)
-        vw = Nothing
+        vw.Dispose()
 
     End Sub
 
@@ -811,7 +814,7 @@ Public Class ctrPulsantiLaterali
         Dim vw As New Archivi.frmArchivioAccumuli()
         vw.Owner = Me.ParentForm()
         vw.ShowDialog(Me)
-        vw = Nothing
+        vw.Dispose()
 
     End Sub
 
