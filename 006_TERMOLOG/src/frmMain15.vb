@@ -140,10 +140,12 @@ Public Class frmMain15
         'notifiche ogni 24 ore 
         TimerNotifiche = New System.Timers.Timer(60 * 60 * 1000 * 24)
         TimerNotifiche.AutoReset = True
+        TimerNotifiche.SynchronizingObject = Me
         TimerNotifiche.Start()
         'autoupdate ogni ora
         TimerAutoupdate = New System.Timers.Timer(60 * 60 * 1000)
         TimerAutoupdate.AutoReset = True
+        TimerAutoupdate.SynchronizingObject = Me
         TimerAutoupdate.Start()
 
         WorkerUtente = New ComponentModel.BackgroundWorker
@@ -544,7 +546,7 @@ Public Class frmMain15
                 VecchiaVersione = Path.Combine(Folder_Autoupdate, "VersioneAggiornamento.txt")
             End If
             versione = pathAutoupdate
-            versione += "VersioneAggiornamento.txt"
+            versione += "VersioneAggiornamento"
             versione += ".txt"
             My.Computer.Network.DownloadFile(versione, NuovaVersione)
             If File.Exists(NuovaVersione) Then
@@ -1001,7 +1003,7 @@ Public Class frmMain15
             If fi.Count > 0 Then
                 For i = 0 To fi.Count - 1
                     'verifica che il nome file inizi con numero
-                    App = System.IO.Path.GetFileName(fi(i)).Substring(0, 6)
+                    App = Strings.Left(System.IO.Path.GetFileName(fi(i)), 6)
                     If IsNumeric(App) Then
                         'sposta il file help
                         fn = System.IO.Path.Combine(Folder_ImmaginiHelp, System.IO.Path.GetFileName(fi(i)))
@@ -1054,6 +1056,7 @@ Public Class frmMain15
         If File.Exists(App) Then
             fn = Path.Combine(Folder_CENED_2_0, "batchLogical.jar")
             'cancello comunque
+            Err.Clear()
             File.Delete(fn)
             If Err.Number = 0 Then
                 'se è andato a buon fine la cancellazione copio e cancello ultimo
@@ -1625,7 +1628,9 @@ Public Class frmMain15
         'determina corretto disegno
         If notifiche Is Nothing OrElse notifiche.Count < win.AlertId + 1 Then Exit Sub
         Dim notifica As Archivi.Notifica = notifiche(win.AlertId)
-        e.Graphics.FillRectangle(New System.Drawing.SolidBrush(notifica.CosaToColor), New Rectangle(win.Width - 10, 2, 8, win.Height - 4))
+        Dim brushAlert As New System.Drawing.SolidBrush(notifica.CosaToColor)
+        e.Graphics.FillRectangle(brushAlert, New Rectangle(win.Width - 10, 2, 8, win.Height - 4))
+        brushAlert.Dispose()
         notifica = Nothing
     End Sub
     Private PenBorderAlert As New System.Drawing.Pen(Color.FromArgb(170, 170, 170), 1)
@@ -1675,6 +1680,7 @@ Public Class frmMain15
     End Sub
     Private Sub TimerPromemoriaElapsed(sender As Object, e As ElapsedEventArgs)
         '-----------------------------------------------------------------------
+        SyncLock LockNotifiche
         GetNotifiche()
         'esegue la notificata.. se trova qualcosa poi lo imposta come notificato
         'in modo tale da non rendere possibile trovare altre volte la stessa notificata
@@ -1694,6 +1700,7 @@ Public Class frmMain15
                 Exit For
             End If
         Next
+        End SyncLock
 
     End Sub
 #Region "Evento"
@@ -1719,7 +1726,7 @@ Public Class frmMain15
             End If
             'riprogrammazione timer
             If WorkerNotifiche.IsBusy AndAlso Not WorkerNotifiche.CancellationPending Then WorkerNotifiche.CancelAsync()
-            WorkerNotifiche.RunWorkerAsync()
+            If Not WorkerNotifiche.IsBusy Then WorkerNotifiche.RunWorkerAsync()
         End If
         frm = Nothing
     End Sub
@@ -1745,7 +1752,7 @@ Public Class frmMain15
             End If
             'riprogrammazione timer
             If WorkerNotifiche.IsBusy AndAlso Not WorkerNotifiche.CancellationPending Then WorkerNotifiche.CancelAsync()
-            WorkerNotifiche.RunWorkerAsync()
+            If Not WorkerNotifiche.IsBusy Then WorkerNotifiche.RunWorkerAsync()
         End If
         frm = Nothing
     End Sub
@@ -1852,7 +1859,13 @@ Public Class frmMain15
         '-------------------------------------------------------------
         On Error Resume Next
         'notifiche
-        GetNotifiche()
+        GetNotificheSincronizzato()
+    End Sub
+    Private ReadOnly LockNotifiche As New Object
+    Private Sub GetNotificheSincronizzato()
+        SyncLock LockNotifiche
+            GetNotifiche()
+        End SyncLock
     End Sub
     Private Sub WorkerNotifiche_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerNotifiche.RunWorkerCompleted
         '-------------------------------------------------------------

@@ -118,6 +118,37 @@ Public Class HomeTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub UpdatePackageButton_WithTheServersVersionAlreadyInstalled_SaysSoAndDownloadsNothing()
+        Dim ping = Path.Combine(Programma.Folder_INI(), "ping.txt")
+        File.WriteAllText(ping, "1")
+        Dim locale = Path.Combine(Directory.CreateDirectory(Programma.Folder_Autoupdate()).FullName, "VersioneAggiornamento.txt")
+        File.WriteAllText(locale, "15.0.7")
+        ' the update server's folder of packages holds the same version file
+        Dim server As New Net.HttpListener()
+        server.Prefixes.Add("http://127.0.0.1:8733/wsautoupdate/pacchetti/")
+        server.Start()
+        server.BeginGetContext(Sub(r)
+                                   Dim c = server.EndGetContext(r)
+                                   Dim dati = If(c.Request.Url.AbsolutePath.EndsWith("/VersioneAggiornamento.txt"), Text.Encoding.UTF8.GetBytes("15.0.7"), Nothing)
+                                   If dati Is Nothing Then c.Response.StatusCode = 404 Else c.Response.OutputStream.Write(dati, 0, dati.Length)
+                                   c.Response.Close()
+                               End Sub, Nothing)
+        Try
+            Using home = NuovaHome()
+                Dim viste As List(Of Form) = Nothing
+                Assert.Null(Avviato("TERMOLOG.DownloaderH.exe", Sub() viste = Finestre(Sub() Clicca(VoceAiuto(home, "btnHelpPacchetto")))))
+                Application.DoEvents()
+                Assert.StartsWith("TERMOLOG è già aggiornato", Campo(Of String)(Assert.Single(viste), "msgbox_text"))
+            End Using
+        Finally
+            server.Close()
+            File.Delete(locale)
+            File.Delete(Path.Combine(Programma.Folder_Autoupdate(), "NuovaVersioneAggiornamento.txt"))
+            File.Delete(ping)
+        End Try
+    End Sub
+
 #Region "helpers"
     Private Shared Function NuovaHome() As TERMOLOG.frmMain15
         Dim home As New TERMOLOG.frmMain15()
