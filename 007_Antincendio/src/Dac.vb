@@ -219,21 +219,26 @@ Public Class clStampaDeroga
 
 	Public Sub Stampa()
 
-		' A failing step is skipped and the next one still runs, including the save.
-		On Error Resume Next
+		' Without the template, or when a step fails, nothing is saved, so the caller skips this
+		' derogation (AggiungiDeroghe inserts only the files that exist).
+		If Not File.Exists(Me.p_nomeTemplate) Then Exit Sub
 
-		Using txText As New TXTextControl.TextControl
-			' The control is never placed on a form, so its handle is created explicitly.
-			txText.CreateControl()
-			StampaGenerica.CaricaFile(txText, Me.p_nomeTemplate, False)
+		Try
+			Using txText As New TXTextControl.TextControl
+				' The control is never placed on a form, so its handle is created explicitly.
+				txText.CreateControl()
+				StampaGenerica.CaricaFile(txText, Me.p_nomeTemplate, False)
 
-			For Each campo As TXTextControl.ApplicationField In txText.ApplicationFields
-				Stampa(campo, txText)
-			Next
+				For Each campo As TXTextControl.ApplicationField In txText.ApplicationFields
+					Stampa(campo, txText)
+				Next
 
-			' Saved before the Using block disposes the control.
-			StampaGenerica.SalvaDOC(txText, Me.p_nomeFileFinale)
-		End Using
+				' Saved before the Using block disposes the control.
+				StampaGenerica.SalvaDOC(txText, Me.p_nomeFileFinale)
+			End Using
+		Catch ex As Exception
+			LogWriter.Log.WriteException(ex)
+		End Try
 
 	End Sub
 
