@@ -48,7 +48,9 @@ Public Class FormMAIN
 
         Call Me.Close()
 
-        Call Application.Exit()
+        If Me.IsDisposed Then
+            Call Application.Exit()
+        End If
 
     End Sub
 
@@ -407,12 +409,6 @@ Public Class FormMAIN
 
         controllaPresenzaChiaveNelProgramma()
 
-        ' The current project is closed and its temp folder removed before the file dialog opens.
-        ' Cancelling the dialog afterwards leaves no project loaded.
-        If Not ChiudiProgettoCorrente() Then
-            Exit Sub
-        End If
-
         ' An empty name opens the file dialog. A cancelled dialog returns empty, and the method
         ' stops.
         If String.IsNullOrEmpty(nomeFile) Then
@@ -420,6 +416,11 @@ Public Class FormMAIN
         End If
 
         If String.IsNullOrEmpty(nomeFile) Then
+            Exit Sub
+        End If
+
+        ' The current project is closed and its temp folder removed only after a file is chosen.
+        If Not ChiudiProgettoCorrente() Then
             Exit Sub
         End If
 
