@@ -111,13 +111,13 @@ Public Class clPIN2_1_Stampa
                 Case "Data_progetto".ToUpper()
                     ' ToShortDateString follows the current culture's short date pattern. An
                     ' Italian culture prints day/month/year with a four-digit year.
-                    valoreCampo = .Data_progetto.ToShortDateString
+                    If .Data_progetto <> Date.MinValue Then valoreCampo = .Data_progetto.ToShortDateString
                 Case "Nprotocollo".ToUpper
                     valoreCampo = .NProtocollo
 
 
                 Case "Data_progetto2".ToUpper()
-                    valoreCampo = .Data_progetto2.ToShortDateString
+                    If .Data_progetto2 <> Date.MinValue Then valoreCampo = .Data_progetto2.ToShortDateString
                 Case "Nprotocollo2".ToUpper()
                     valoreCampo = .Nprotocollo2
 
@@ -128,7 +128,7 @@ Public Class clPIN2_1_Stampa
                     valoreCampo = .documentazioneTecnica
 
                 Case "Data_Asseverazione".ToUpper()
-                    valoreCampo = .Data_Asseverazione.ToShortDateString
+                    If .Data_Asseverazione <> Date.MinValue Then valoreCampo = .Data_Asseverazione.ToShortDateString
 
                 Case "Doc_prog1".ToUpper()
                     valoreCampo = .Doc_prog1

@@ -106,11 +106,11 @@ Public Class clPIN2_Stampa
                 ' date format therefore depends on the regional settings of the machine that
                 ' builds the PDF. The same holds for every date field below.
                 Case "Data_progetto".ToUpper
-                    testo = PIN2.Data_progetto.ToShortDateString
+                    testo = If(PIN2.Data_progetto = Date.MinValue, String.Empty, PIN2.Data_progetto.ToShortDateString)
                 Case "Nprotocollo".ToUpper
                     testo = PIN2.NProtocollo
                 Case "Data_progetto2".ToUpper
-                    testo = PIN2.Data_progetto2.ToShortDateString
+                    testo = If(PIN2.Data_progetto2 = Date.MinValue, String.Empty, PIN2.Data_progetto2.ToShortDateString)
                 Case "Nprotocollo2".ToUpper
                     testo = PIN2.Nprotocollo2
                 Case "relazionetecnica".ToUpper
@@ -177,7 +177,7 @@ Public Class clPIN2_Stampa
                 Case "Versamento".ToUpper
                     testo = PIN2.Versamento
                 Case "Data_Versamento".ToUpper
-                    testo = PIN2.Data_Versamento.ToShortDateString
+                    testo = If(PIN2.Data_Versamento = Date.MinValue, String.Empty, PIN2.Data_Versamento.ToShortDateString)
                 Case "Tesoreria_Versamento".ToUpper
                     testo = PIN2.Tesoreria_Versamento
                 Case "Totale_Versamento".ToUpper
@@ -246,7 +246,7 @@ Public Class clPIN2_Stampa
                 Case "Diverso_PEC".ToUpper
                     testo = PIN2.Diverso_PEC
                 Case "Data_SCIA".ToUpper
-                    testo = PIN2.Data_SCIA.ToShortDateString
+                    testo = If(PIN2.Data_SCIA = Date.MinValue, String.Empty, PIN2.Data_SCIA.ToShortDateString)
                 Case "Delegato_Titolo".ToUpper
                     testo = PIN2.Delegato_Titolo
                 Case "Delegato_Cognome".ToUpper
@@ -266,7 +266,7 @@ Public Class clPIN2_Stampa
                 Case "Delegato_telefono".ToUpper
                     testo = PIN2.Delegato_telefono
                 Case "Data_delega".ToUpper
-                    testo = PIN2.Data_delega.ToShortDateString
+                    testo = If(PIN2.Data_delega = Date.MinValue, String.Empty, PIN2.Data_delega.ToShortDateString)
                 ' Fields with no mapping land here and keep testo as String.Empty.
                 Case Else
 
