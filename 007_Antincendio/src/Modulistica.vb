@@ -65,7 +65,7 @@ Public Class clPIN2_2_Stampa
             Case "Tavole_Certificazione".ToUpper : vOut = X.Tavole_Certificazione
             ' ToShortDateString follows the current culture, so the printed date format
             ' changes with the machine's regional settings.
-            Case "Data_CERT_REI".ToUpper : vOut = X.Data_CERT_REI.ToShortDateString
+            Case "Data_CERT_REI".ToUpper : vOut = If(X.Data_CERT_REI = Date.MinValue, String.Empty, X.Data_CERT_REI.ToShortDateString)
             Case "N_Fuoco".ToUpper : vOut = X.N_Fuoco
             Case "Elemento_Fuoco".ToUpper : vOut = X.Elemento_Fuoco
             Case "Resistenza_Fuoco".ToUpper : vOut = X.Resistenza_Fuoco
@@ -155,7 +155,7 @@ Public Class clPIN2_3_Stampa
             Case "Tavole_Certificazione".ToUpper : vOut = X.Tavole_Certificazione
             ' The date field name differs from the certificate's Data_CERT_REI, and its format
             ' also follows the current culture.
-            Case "Data_DICH_PROD".ToUpper : vOut = X.Data_DICH_PROD.ToShortDateString
+            Case "Data_DICH_PROD".ToUpper : vOut = If(X.Data_DICH_PROD = Date.MinValue, String.Empty, X.Data_DICH_PROD.ToShortDateString)
             Case "Numero_Identificativo".ToUpper : vOut = X.Numero_Identificativo
             Case "Classe_Reazione".ToUpper : vOut = X.Classe_Reazione
             Case "Classe_Resistenza".ToUpper : vOut = X.Classe_Resistenza

@@ -84,7 +84,7 @@ Public Class clPIN1_Stampa
             Case "Deroga_nFascicoli".ToUpper : valore = clArchivio.Deroga_nFascicoli : Case "Deroga_nElaborati".ToUpper : valore = clArchivio.Deroga_nElaborati
             ' ToShortDateString formats with the current thread culture, so the printed date
             ' layout depends on the machine's regional settings.
-            Case "Versamento".ToUpper : valore = clArchivio.Versamento : Case "Data_Versamento".ToUpper : valore = clArchivio.Data_Versamento.ToShortDateString
+            Case "Versamento".ToUpper : valore = clArchivio.Versamento : Case "Data_Versamento".ToUpper : valore = If(clArchivio.Data_Versamento = Date.MinValue, String.Empty, clArchivio.Data_Versamento.ToShortDateString)
             Case "Tesoreria_Versamento".ToUpper : valore = clArchivio.Tesoreria_Versamento
             Case "Totale_Versamento".ToUpper : valore = clArchivio.Totale_Versamento
             'Pagina2
@@ -108,7 +108,7 @@ Public Class clPIN1_Stampa
             Case "Diverso_PEC".ToUpper : valore = clArchivio.Diverso_PEC
             ' Evaluation and delegation dates use the same culture-dependent short format as the
             ' payment date.
-            Case "Data_valutazione".ToUpper : valore = clArchivio.Data_valutazione.ToShortDateString
+            Case "Data_valutazione".ToUpper : valore = If(clArchivio.Data_valutazione = Date.MinValue, String.Empty, clArchivio.Data_valutazione.ToShortDateString)
             Case "Delegato_Titolo".ToUpper : valore = clArchivio.Delegato_Titolo
             Case "Delegato_Cognome".ToUpper : valore = clArchivio.Delegato_Cognome
             Case "Delegato_nome".ToUpper : valore = clArchivio.Delegato_nome
@@ -118,7 +118,7 @@ Public Class clPIN1_Stampa
             Case "Delegato_comune".ToUpper : valore = clArchivio.Delegato_comune
             Case "Delegato_provincia".ToUpper : valore = clArchivio.Delegato_provincia
             Case "Delegato_telefono".ToUpper : valore = clArchivio.Delegato_telefono
-            Case "Data_delega".ToUpper : valore = clArchivio.Data_delega.ToShortDateString
+            Case "Data_delega".ToUpper : valore = If(clArchivio.Data_delega = Date.MinValue, String.Empty, clArchivio.Data_delega.ToShortDateString)
             ' Any field not listed above keeps the initial String.Empty, and that empty value is
             ' still passed to SettaValore below.
             Case Else

@@ -166,14 +166,14 @@ Public Class clPIN2_4_Stampa
             Case "Progettista_Cognome_Nome".ToUpper : Valore = PIN2_4.Progettista_Cognome_Nome
             ' The text follows the current culture's short date pattern, so the printed format
             ' depends on the machine's regional settings.
-            Case "Data_prog".ToUpper : Valore = PIN2_4.Data_prog.ToShortDateString()
+            Case "Data_prog".ToUpper : Valore = If(PIN2_4.Data_prog = Date.MinValue, String.Empty, PIN2_4.Data_prog.ToShortDateString())
             Case "Progettista_Ordine".ToUpper : Valore = PIN2_4.Progettista_Ordine
             Case "Progettista_Numero".ToUpper : Valore = PIN2_4.Progettista_numero
             Case "Disp_prev_inc".ToUpper : Valore = PIN2_4.Disp_prev_inc
             Case "ALTRO_specificare".ToUpper : Valore = PIN2_4.ALTRO_specificare
             Case "ALTRO_specificare2".ToUpper : Valore = PIN2_4.ALTRO_specificare2
             ' Uses the same culture-dependent short date format as Data_prog.
-            Case "Data_DICH_IMP".ToUpper : Valore = PIN2_4.Data_DICH_IMP.ToShortDateString()
+            Case "Data_DICH_IMP".ToUpper : Valore = If(PIN2_4.Data_DICH_IMP = Date.MinValue, String.Empty, PIN2_4.Data_DICH_IMP.ToShortDateString())
         End Select
 
 #End Region

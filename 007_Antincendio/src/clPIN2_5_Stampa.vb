@@ -76,7 +76,7 @@ Public Class clPIN2_5_Stampa
             Case "Disposizioni_UNI".ToUpper : val = pin.Disposizioni_UNI
             ' ToShortDateString follows the current thread culture, so the printed date layout
             ' changes with the machine's regional settings.
-            Case "Data_CERT_IMP".ToUpper : val = pin.Data_CERT_IMP.ToShortDateString
+            Case "Data_CERT_IMP".ToUpper : val = If(pin.Data_CERT_IMP = Date.MinValue, String.Empty, pin.Data_CERT_IMP.ToShortDateString)
         End Select
         ' Runs for every field, matched or not.
         SettaValore(fld, val)

@@ -42,13 +42,13 @@ Public Class clPIN3_1_Stampa
 			Case "Attivita_Comune".ToUpper : Testo = Rec.Attivita_Comune
 			Case "Attivita_Provincia".ToUpper : Testo = Rec.Attivita_Provincia
 			Case "Attivita_telefono".ToUpper : Testo = Rec.Attivita_telefono
-			' ToShortDateString follows the current culture, and a Date left at Nothing prints as
-			' 01/01/0001.
-			Case "Data_PresSCIA".ToUpper : Testo = Rec.Data_PresSCIA.ToShortDateString
+			' ToShortDateString follows the current culture, and a Date never set (01/01/0001)
+			' prints blank.
+			Case "Data_PresSCIA".ToUpper : Testo = If(Rec.Data_PresSCIA = Date.MinValue, String.Empty, Rec.Data_PresSCIA.ToShortDateString)
 			Case "Firma_Respattivita".ToUpper : Testo = Rec.Firma_Respattivita
-			Case "Data2_PresSCIA".ToUpper : Testo = Rec.Data2_PresSCIA.ToShortDateString
+			Case "Data2_PresSCIA".ToUpper : Testo = If(Rec.Data2_PresSCIA = Date.MinValue, String.Empty, Rec.Data2_PresSCIA.ToShortDateString)
 			Case "Firma2_Respattivita".ToUpper : Testo = Rec.Firma2_Respattivita
-			Case "Data_Sopralluogo".ToUpper : Testo = Rec.Data_Sopralluogo.ToShortDateString
+			Case "Data_Sopralluogo".ToUpper : Testo = If(Rec.Data_Sopralluogo = Date.MinValue, String.Empty, Rec.Data_Sopralluogo.ToShortDateString)
 			' CStr sends the value's string form, so the field receives text, not a typed value.
 			Case "Estinzione".ToUpper : Testo = CStr(Rec.Estinzione)
 			Case "Estinzione_controllo".ToUpper : Testo = Rec.Estinzione_controllo
@@ -70,7 +70,7 @@ Public Class clPIN3_1_Stampa
 			Case "Prodotti3".ToUpper : Testo = Rec.Prodotti3
 			Case "Prod4".ToUpper : Testo = CStr(Rec.Prod4)
 			Case "Prodotti4".ToUpper : Testo = Rec.Prodotti4
-			Case "Data_asseverazione_31".ToUpper : Testo = Rec.Data_asseverazione_31.ToShortDateString
+			Case "Data_asseverazione_31".ToUpper : Testo = If(Rec.Data_asseverazione_31 = Date.MinValue, String.Empty, Rec.Data_asseverazione_31.ToShortDateString)
 
 		End Select
 		SettaValore(f, Testo)

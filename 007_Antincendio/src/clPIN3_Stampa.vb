@@ -72,10 +72,10 @@ Public Class clPIN3_Stampa
 				Case "Impresa_PEC".ToUpper : Valore = pin.Impresa_PEC
 				' ToShortDateString follows the current thread culture, so the printed date format
 				' changes with the machine's regional settings.
-				Case "Data_presentazione".ToUpper : Valore = pin.Data_presentazione.ToShortDateString
-				Case "Data2_presentazione".ToUpper : Valore = pin.Data2_presentazione.ToShortDateString
-				Case "Data3_presentazione".ToUpper : Valore = pin.Data3_presentazione.ToShortDateString
-				Case "Data4_presentazione".ToUpper : Valore = pin.Data4_presentazione.ToShortDateString
+				Case "Data_presentazione".ToUpper : Valore = If(pin.Data_presentazione = Date.MinValue, String.Empty, pin.Data_presentazione.ToShortDateString)
+				Case "Data2_presentazione".ToUpper : Valore = If(pin.Data2_presentazione = Date.MinValue, String.Empty, pin.Data2_presentazione.ToShortDateString)
+				Case "Data3_presentazione".ToUpper : Valore = If(pin.Data3_presentazione = Date.MinValue, String.Empty, pin.Data3_presentazione.ToShortDateString)
+				Case "Data4_presentazione".ToUpper : Valore = If(pin.Data4_presentazione = Date.MinValue, String.Empty, pin.Data4_presentazione.ToShortDateString)
 				Case "Attivita".ToUpper : Valore = pin.Attivita
 				Case "Attivita_Indirizzo".ToUpper : Valore = pin.Attivita_Indirizzo
             Case "Attivita_Civico".ToUpper : Valore = pin.Attivita_Civico
@@ -98,7 +98,7 @@ Public Class clPIN3_Stampa
             Case "Numero_documenti_1".ToUpper : Valore = pin.Numero_documenti_1
             Case "Numero_documenti2".ToUpper : Valore = pin.Numero_documenti2
             Case "Versamento".ToUpper : Valore = pin.Versamento
-            Case "Data_Versamento".ToUpper : Valore = pin.Data_Versamento.ToShortDateString
+            Case "Data_Versamento".ToUpper : Valore = If(pin.Data_Versamento = Date.MinValue, String.Empty, pin.Data_Versamento.ToShortDateString)
             Case "Tesoreria_Versamento".ToUpper : Valore = pin.Tesoreria_Versamento
             Case "Totale_Versamento".ToUpper : Valore = pin.Totale_Versamento
             Case "Nattivita_1".ToUpper : Valore = pin.Nattivita_1
@@ -130,7 +130,7 @@ Public Class clPIN3_Stampa
             Case "Diverso_telefono".ToUpper : Valore = pin.Diverso_telefono
             Case "Diverso_mail".ToUpper : Valore = pin.Diverso_mail
             Case "Diverso_PEC".ToUpper : Valore = pin.Diverso_PEC
-            Case "Data_Rinnovo".ToUpper : Valore = pin.Data_Rinnovo.ToShortDateString
+            Case "Data_Rinnovo".ToUpper : Valore = If(pin.Data_Rinnovo = Date.MinValue, String.Empty, pin.Data_Rinnovo.ToShortDateString)
             Case "Delegato_Titolo".ToUpper : Valore = pin.Delegato_Titolo
             Case "Delegato_Cognome".ToUpper : Valore = pin.Delegato_Cognome
             Case "Delegato_nome".ToUpper : Valore = pin.Delegato_nome
@@ -141,7 +141,7 @@ Public Class clPIN3_Stampa
             Case "Delegato_provincia".ToUpper : Valore = pin.Delegato_provincia
             Case "Delegato_telefono".ToUpper : Valore = pin.Delegato_telefono
             ' The template field is called "Delegato_Data" but it takes the value of Data_delega.
-            Case "Delegato_Data".ToUpper : Valore = pin.Data_delega.ToShortDateString
+            Case "Delegato_Data".ToUpper : Valore = If(pin.Data_delega = Date.MinValue, String.Empty, pin.Data_delega.ToShortDateString)
             ' A field with no case here keeps Valore as String.Empty and is still passed to
             ' SettaValore below.
             Case Else

@@ -140,7 +140,7 @@ Public Class clPIN5_Stampa
             Case "Versamento".ToUpper : ValoreDaInserire = pikappa.Versamento
             ' ToShortDateString uses the current culture, so the printed date format follows the
             ' machine's regional settings.
-            Case "Data_Versamento".ToUpper : ValoreDaInserire = pikappa.Data_Versamento.ToShortDateString
+            Case "Data_Versamento".ToUpper : ValoreDaInserire = If(pikappa.Data_Versamento = Date.MinValue, String.Empty, pikappa.Data_Versamento.ToShortDateString)
             Case "Tesoreria_Versamento".ToUpper : ValoreDaInserire = pikappa.Tesoreria_Versamento
             Case "Totale_Versamento".ToUpper : ValoreDaInserire = pikappa.Totale_Versamento
             ' Six payment rows, each with activity number, subcategory and amount. Only rows 1 and
@@ -178,7 +178,7 @@ Public Class clPIN5_Stampa
             Case "Diverso_PEC".ToUpper : ValoreDaInserire = pikappa.Diverso_PEC
 
             ' The Data_nullaosta field takes its value from Data_valutazione.
-            Case "Data_nullaosta".ToUpper : ValoreDaInserire = pikappa.Data_valutazione.ToShortDateString
+            Case "Data_nullaosta".ToUpper : ValoreDaInserire = If(pikappa.Data_valutazione = Date.MinValue, String.Empty, pikappa.Data_valutazione.ToShortDateString)
 
             Case "Delegato_Titolo".ToUpper : ValoreDaInserire = pikappa.Delegato_Titolo
             Case "Delegato_Cognome".ToUpper : ValoreDaInserire = pikappa.Delegato_Cognome
@@ -190,7 +190,7 @@ Public Class clPIN5_Stampa
             Case "Delegato_provincia".ToUpper : ValoreDaInserire = pikappa.Delegato_provincia
             Case "Delegato_telefono".ToUpper : ValoreDaInserire = pikappa.Delegato_telefono
             ' Same culture-dependent short date format as the payment date.
-            Case "Data_delega".ToUpper : ValoreDaInserire = pikappa.Data_delega.ToShortDateString
+            Case "Data_delega".ToUpper : ValoreDaInserire = If(pikappa.Data_delega = Date.MinValue, String.Empty, pikappa.Data_delega.ToShortDateString)
 
 
         End Select

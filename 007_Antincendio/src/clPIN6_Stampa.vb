@@ -149,9 +149,9 @@ Public Class clPIN6_Stampa
                     Case "dataProg1".ToUpper
                         ' Dates are written with ToShortDateString, so their format follows the
                         ' current culture of the running thread.
-                        name = .dataProg1.ToShortDateString
+                        name = If(.dataProg1 = Date.MinValue, String.Empty, .dataProg1.ToShortDateString)
                     Case "dataProg2".ToUpper
-                        name = .dataProg2.ToShortDateString
+                        name = If(.dataProg2 = Date.MinValue, String.Empty, .dataProg2.ToShortDateString)
                     Case "protProg1".ToUpper
                         name = .protProg1
                     Case "protProg2".ToUpper
@@ -204,7 +204,7 @@ Public Class clPIN6_Stampa
                     Case "Versamento".ToUpper
                         name = .Versamento
                     Case "Data_Versamento".ToUpper
-                        name = .Data_Versamento.ToShortDateString
+                        name = If(.Data_Versamento = Date.MinValue, String.Empty, .Data_Versamento.ToShortDateString)
                     Case "Tesoreria_Versamento".ToUpper
                         name = .Tesoreria_Versamento
                     Case "Totale_Versamento".ToUpper
@@ -282,7 +282,7 @@ Public Class clPIN6_Stampa
                     Case "Data_Verifica".ToUpper
                         ' The inspection-date box is filled from Data_valutazione, not from a
                         ' member named after the field.
-                        name = .Data_valutazione.ToShortDateString
+                        name = If(.Data_valutazione = Date.MinValue, String.Empty, .Data_valutazione.ToShortDateString)
                     ' No value is chosen for an unlisted field, so name stays String.Empty and
                     ' SettaValore below is still called with it for every field of the form.
                     Case Else

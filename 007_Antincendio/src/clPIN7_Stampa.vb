@@ -154,7 +154,7 @@ Public Class clPIN7_Stampa
                 ' Data_Voltura is filled from Data_valutazione. ToShortDateString follows the
                 ' current thread culture, so the printed date format depends on the machine's
                 ' regional settings.
-                v = p.Data_valutazione.ToShortDateString
+                v = If(p.Data_valutazione = Date.MinValue, String.Empty, p.Data_valutazione.ToShortDateString)
             End If
 
             ' This runs for every field, matched or not, so unlisted fields are written with an

@@ -177,7 +177,7 @@ Public Class clPin4_Stampa
             Case "Versamento".ToUpper : valoreCampo = dati.Versamento
             ' ToShortDateString follows the current thread culture, so the printed date format
             ' depends on the machine's regional settings.
-            Case "Data_Versamento".ToUpper : valoreCampo = dati.Data_Versamento.ToShortDateString
+            Case "Data_Versamento".ToUpper : valoreCampo = If(dati.Data_Versamento = Date.MinValue, String.Empty, dati.Data_Versamento.ToShortDateString)
             Case "Tesoreria_Versamento".ToUpper : valoreCampo = dati.Tesoreria_Versamento
             Case "Totale_Versamento".ToUpper : valoreCampo = dati.Totale_Versamento
             Case "Deroga_Nattivita".ToUpper : valoreCampo = dati.Deroga_Nattivita
@@ -218,7 +218,7 @@ Public Class clPin4_Stampa
             Case "Istanza_pagine".ToUpper : valoreCampo = dati.Istanza_pagine
             ' The template field Data_istanza is filled from Data_valutazione, not from a
             ' property with a matching name.
-            Case "Data_istanza".ToUpper : valoreCampo = dati.Data_valutazione.ToShortDateString
+            Case "Data_istanza".ToUpper : valoreCampo = If(dati.Data_valutazione = Date.MinValue, String.Empty, dati.Data_valutazione.ToShortDateString)
 
             Case "Delegato_Titolo".ToUpper : valoreCampo = dati.Delegato_Titolo
             Case "Delegato_Cognome".ToUpper : valoreCampo = dati.Delegato_Cognome
@@ -229,7 +229,7 @@ Public Class clPin4_Stampa
             Case "Delegato_comune".ToUpper : valoreCampo = dati.Delegato_comune
             Case "Delegato_provincia".ToUpper : valoreCampo = dati.Delegato_provincia
             Case "Delegato_telefono".ToUpper : valoreCampo = dati.Delegato_telefono
-            Case "Data_delega".ToUpper : valoreCampo = dati.Data_delega.ToShortDateString
+            Case "Data_delega".ToUpper : valoreCampo = If(dati.Data_delega = Date.MinValue, String.Empty, dati.Data_delega.ToShortDateString)
             ' Fields not listed here leave valoreCampo empty. SettaValore is still called for
             ' them, with an empty string.
             Case Else

@@ -327,6 +327,22 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' PIN 2.4 of a new case printed before its dates are entered: the project and declaration dates stay blank (they
+    ' printed 01/01/0001).
+    <Fact>
+    Public Sub ModuloPIN2_4_SenzaDateStampatoSenzaData()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pin24_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        ModelliInstallati()
+        Antincendio.clPratica.Nuovo()
+        Dim stampa As New Antincendio.clPIN2_4_Stampa
+        stampa.Stampa()
+        Assert.True(IO.File.Exists(stampa.nomeFileFinale), "no form")
+        Using doc = UglyToad.PdfPig.PdfDocument.Open(stampa.nomeFileFinale)
+            Assert.DoesNotContain("0001", String.Concat(doc.GetPages().Select(Function(p) p.Text)))
+        End Using
+    End Sub
+
     ' The prototype of the case database as the README's start steps put it in the user's archive folder.
     Private Shared Sub PrototipoInstallato()
         Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)
