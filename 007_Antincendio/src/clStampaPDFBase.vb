@@ -116,6 +116,7 @@ Public MustInherit Class clStampaPDFBase
         ' Pages are appended in list order; an existing output file is overwritten.
         PdfDocumentBase.Merge(mergedDocument, listaPDF.ToArray)
         mergedDocument.Save(nomeFileFinale)
+        mergedDocument.Close(True)
     End Sub
 
     ''' <summary>
