@@ -192,8 +192,10 @@ Partial Public Class ctr74_Sezione_2_3_5
     ''' zero or less needs one 5F.
     ''' </summary>
     Private Sub CalcolaEstenitori()
-        Dim Sc As Single
-        Sc = txtSuperficieCottura.Value
+        Dim Sc As Double
+        ' Through Decimal, so a Single such as 0.3 becomes the Double 0.3 of the band limits (a
+        ' direct widening gives 0.30000001, just above the limit).
+        Sc = CDec(txtSuperficieCottura.Value)
         ' Resets all counts so a class from the previous band does not carry over.
         f5 = 0
         f25 = 0

@@ -327,6 +327,25 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Page 2.3.5 of a 74 case with kitchens: a cooking surface Sc of 0.3 m2, the top of its band, asks for two 25 F
+    ' extinguishers, so two of them leave no warning (the surface read as a Single came to 0.30000001 and fell in the
+    ' next band, which asks for a 75 F).
+    <Fact>
+    Public Sub Pagina74_2_3_5_SuperficieAlLimiteDellaFascia()
+        Dim pagina = PaginaSezione74("2.3.5", Sub(p) p.Cucine = True)
+        Using f As New Form
+            f.Controls.Add(pagina.Item1)
+            f.Show()
+            pagina.Item1.New_Load(pagina.Item2)
+            Dim numeri = pagina.Item1.Controls.Find("tbl", True)(0).Controls.OfType(Of Antincendio.CompilaNumero)().ToList()
+            numeri.Single(Function(n) n.Testo = "Numero estintori di classe 25F").Value = 2
+            Dim superficie = numeri.Single(Function(n) n.Testo = "Superficie di cottura da proteggere (Sc)")
+            superficie.Value = 0.3F
+            Assert.Equal(String.Empty, superficie.Controls.Find("lblDeroga", True)(0).Text)
+            f.Close()
+        End Using
+    End Sub
+
     ' PIN 2.4 of a new case printed before its dates are entered: the project and declaration dates stay blank (they
     ' printed 01/01/0001).
     <Fact>
@@ -342,6 +361,18 @@ Public Class PraticaAntincendioTests
             Assert.DoesNotContain("0001", String.Concat(doc.GetPages().Select(Function(p) p.Text)))
         End Using
     End Sub
+
+    ' A page of a new 74 case (category 2) with the case's own answers set by imposta, and the section record it edits.
+    Private Shared Function PaginaSezione74(codice As String, imposta As Action(Of TERMOLOG.Archivi.Antincendio.CompilazioneSezione74)) As Tuple(Of Antincendio.ctrCompilazioneBase, TERMOLOG.Archivi.Antincendio.CompilazioneSezione)
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_pagina_" & Guid.NewGuid().ToString("N"))).FullName
+        PrototipoInstallato()
+        TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
+        Antincendio.clPratica.Nuovo()
+        Antincendio.clPratica.Archivio.Pratica.SettaAttività(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, 2)
+        imposta(CType(Antincendio.clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74))
+        Return Tuple.Create(Antincendio.ctrCompilazioneBase.GetCtrCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, codice),
+                            TERMOLOG.Archivi.Antincendio.HelperAntincendio.TipoCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, codice))
+    End Function
 
     ' The prototype of the case database as the README's start steps put it in the user's archive folder.
     Private Shared Sub PrototipoInstallato()
