@@ -64,11 +64,11 @@ Public Class ctr74_Sezione_3_3_4_1
     Protected Overrides Sub ReLoad()
         MyBase.ReLoad()
 
-        ' Both flush-mounting items follow DensitàGasInferiore08 on the main record and are
-        ' recomputed on every reload. The cast throws if the main record is not a
-        ' CompilazioneSezione74.
+        ' The ceiling item follows DensitàGasInferiore08 and the floor item DensitàGasSuperiore08 on
+        ' the main record (an unanswered density enables neither); both are recomputed on every
+        ' reload. The cast throws if the main record is not a CompilazioneSezione74.
         Me.chkFiloSoffitto.Enabled = DirectCast(clPratica.Archivio.Pratica.CompilazioneSezione, CompilazioneSezione74).DensitàGasInferiore08
-        Me.chkFiloPavimento.Enabled = DirectCast(clPratica.Archivio.Pratica.CompilazioneSezione, CompilazioneSezione74).DensitàGasInferiore08
+        Me.chkFiloPavimento.Enabled = DirectCast(clPratica.Archivio.Pratica.CompilazioneSezione, CompilazioneSezione74).DensitàGasSuperiore08
 
         Me.ScriviCampiNelControllo()
 

@@ -65,10 +65,10 @@ Public Class ctr74_Sezione_4_3_4_1
     Protected Overrides Sub ReLoad()
         MyBase.ReLoad()
 
-        ' The flag comes from the practice-wide section 74, not from Sezione, so the ceiling and
-        ' floor checks are re-enabled or disabled on every reload.
+        ' The density flags come from the practice-wide section 74, not from Sezione, so the ceiling
+        ' (gas below 0.8) and floor (gas above 0.8) checks are re-enabled or disabled on every reload.
         Me.chkFiloSoffitto.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).DensitàGasInferiore08
-        Me.chkFiloPavimento.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).DensitàGasInferiore08
+        Me.chkFiloPavimento.Enabled = CType(clPratica.Archivio.Pratica.CompilazioneSezione, TERMOLOG.Archivi.Antincendio.CompilazioneSezione74).DensitàGasSuperiore08
 
         Me.ScriviCampiNelControllo()
 

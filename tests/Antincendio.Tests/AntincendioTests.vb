@@ -346,6 +346,21 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Page 3.3.4.1 of a 74 case fed with a gas heavier than air (density above 0.8): the floor-level opening item is
+    ' open to answer (it followed the lighter-gas flag).
+    <Fact>
+    Public Sub Pagina74_3_3_4_1_FiloPavimentoPerGasPesante()
+        Dim pagina = PaginaSezione74("3.3.4.1", Sub(p) p.DensitàGas = TERMOLOG.Archivi.Antincendio.CompilazioneSezione74.TIPO_DENSITA_GAS.Sup08)
+        Using f As New Form
+            f.Controls.Add(pagina.Item1)
+            f.Show()
+            pagina.Item1.New_Load(pagina.Item2)
+            Dim scelte = pagina.Item1.Controls.Find("tbl", True)(0).Controls.OfType(Of Antincendio.CompilaCheckBox)()
+            Assert.True(scelte.Single(Function(c) c.Testo = "I 2 / 3 della superficie di aerazione sono realizzati a filo pavimento").Enabled)
+            f.Close()
+        End Using
+    End Sub
+
     ' PIN 2.4 of a new case printed before its dates are entered: the project and declaration dates stay blank (they
     ' printed 01/01/0001).
     <Fact>
