@@ -186,6 +186,7 @@ Public Class ctr74_Sezione_5_1_3
         If chkNastriradianti.Checked Is Nothing Then
             Me.txtVolumeLocale.Enabled = False
             Me.txtVolumeInterno.Enabled = False
+            Me.chkTubiradianti_CheckedChanged(chkTubiradianti, e)
             Exit Sub
         End If
         Me.txtVolumeLocale.Enabled = chkNastriradianti.Checked
