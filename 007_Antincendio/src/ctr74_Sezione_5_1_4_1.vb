@@ -112,7 +112,8 @@ Public Class ctr74_Sezione_5_1_4_1
             Me.chkSchermature.Enabled = False
             Exit Sub
         End If
-        ' txtDistanza is left to the materials handler, because it depends on that box.
+        ' txtDistanza also depends on the materials box.
+        Me.txtDistanza.Enabled = (chkTubiradianti.Checked = True AndAlso chkMateriali.Checked IsNot Nothing AndAlso chkMateriali.Checked = True)
         Me.chkMateriali.Enabled = chkTubiradianti.Checked
         Me.txtTemperatura.Enabled = chkTubiradianti.Checked
         Me.chkSchermature.Enabled = chkTubiradianti.Checked
@@ -120,7 +121,7 @@ Public Class ctr74_Sezione_5_1_4_1
 
     Private Sub chkMateriali_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMateriali.CheckedChanged
         ' A box that is Nothing counts as not ticked.
-        Me.txtDistanza.Enabled = (chkMateriali.Checked IsNot Nothing AndAlso chkMateriali.Checked = True)
+        Me.txtDistanza.Enabled = (chkTubiradianti.Checked IsNot Nothing AndAlso chkTubiradianti.Checked = True AndAlso chkMateriali.Checked IsNot Nothing AndAlso chkMateriali.Checked = True)
     End Sub
 
     Private Sub txtTemperatura_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTemperatura.ValueChanged
