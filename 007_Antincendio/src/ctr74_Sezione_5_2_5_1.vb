@@ -106,7 +106,7 @@ Public Class ctr74_Sezione_5_2_5_1 : Inherits ctrCompilazioneBase
 
     ''' <summary>
     ''' An unset tube box disables every dependent field. Otherwise materials, temperature and
-    ''' shields follow the box, and distance is left to the materials handler.
+    ''' shields follow the box, and distance is enabled only when materials is also ticked.
     ''' </summary>
     Private Sub chkTubiradianti_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkTubiradianti.CheckedChanged
         If Not chkTubiradianti.Checked.HasValue Then
@@ -116,14 +116,16 @@ Public Class ctr74_Sezione_5_2_5_1 : Inherits ctrCompilazioneBase
             chkSchermature.Enabled = False
         Else
             chkMateriali.Enabled = chkTubiradianti.Checked.Value
+            txtDistanza.Enabled = chkTubiradianti.Checked.Value AndAlso (chkMateriali.Checked.HasValue AndAlso chkMateriali.Checked.Value)
             txtTemperatura.Enabled = chkTubiradianti.Checked.Value
             chkSchermature.Enabled = chkTubiradianti.Checked.Value
         End If
     End Sub
 
     Private Sub chkMateriali_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkMateriali.CheckedChanged
-        ' Distance is enabled only when materials is ticked; an unset box counts as unticked.
-        txtDistanza.Enabled = (chkMateriali.Checked.HasValue AndAlso chkMateriali.Checked.Value)
+        ' Distance is enabled only when tubes and materials are both ticked; an unset box counts as
+        ' unticked.
+        txtDistanza.Enabled = (chkTubiradianti.Checked.HasValue AndAlso chkTubiradianti.Checked.Value AndAlso chkMateriali.Checked.HasValue AndAlso chkMateriali.Checked.Value)
     End Sub
 
     Private Sub txtTemperatura_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTemperatura.ValueChanged
