@@ -86,6 +86,7 @@ Public Class ctr74_Sezione_7_2_6
             Me.chkComunicazione.Checked = .Comunicazione
             Me.chkSpettacolo.Checked = .Spettacolo
             Me.cmbAltriAmbienti.SelectedValue = .AltriAmbienti
+            Me.chkAperture.Checked = .Aperture
             Me.chkAltreModalita.Checked = .AltreModalita
             Me.txtDescrizione.Value = .Descrizione
         End With
@@ -97,6 +98,7 @@ Public Class ctr74_Sezione_7_2_6
             .Comunicazione = Me.chkComunicazione.Checked
             .Spettacolo = Me.chkSpettacolo.Checked
             .AltriAmbienti = Me.cmbAltriAmbienti.SelectedValue
+            .Aperture = Me.chkAperture.Checked
             .AltreModalita = Me.chkAltreModalita.Checked
             .Descrizione = Me.txtDescrizione.Value
         End With

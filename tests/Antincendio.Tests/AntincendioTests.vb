@@ -361,6 +361,30 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Page 7.2.6 of a 74 case with a gas heavier than air: the controlled-openings answer is stored with the section and
+    ' shown again when the page is opened anew (it was neither stored nor shown).
+    <Fact>
+    Public Sub Pagina74_7_2_6_ApertureRegistrate()
+        Dim pagina = PaginaSezione74("7.2.6", Sub(p) p.DensitàGas = TERMOLOG.Archivi.Antincendio.CompilazioneSezione74.TIPO_DENSITA_GAS.Sup08)
+        Dim aperture = Function(c As Control) c.Controls.Find("tbl", True)(0).Controls.OfType(Of Antincendio.CompilaCheckBox)().Single(Function(x) x.Testo = "Aperture di aerazione comandate")
+        Using f As New Form
+            f.Controls.Add(pagina.Item1)
+            f.Show()
+            pagina.Item1.New_Load(pagina.Item2)
+            aperture(pagina.Item1).Checked = True
+            pagina.Item1.Controlla()
+            f.Close()
+        End Using
+        Dim riaperta = Antincendio.ctrCompilazioneBase.GetCtrCompilazioneSezione(TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA.Att_74, "7.2.6")
+        Using f As New Form
+            f.Controls.Add(riaperta)
+            f.Show()
+            riaperta.New_Load(pagina.Item2)
+            Assert.Equal(True, aperture(riaperta).Checked)
+            f.Close()
+        End Using
+    End Sub
+
     ' PIN 2.4 of a new case printed before its dates are entered: the project and declaration dates stay blank (they
     ' printed 01/01/0001).
     <Fact>
