@@ -321,6 +321,9 @@ Public Class ctr75_Sezione_6_5_3
 
 
 	Private Sub chkAttivitaPubblico_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAttivitaPubblico.CheckedChanged
+		' Sa is asked only when the filter is checked and public access is explicitly False.
+		chkRequisitoSa.Enabled = chkComuncazioneFiltro.Checked.HasValue AndAlso chkComuncazioneFiltro.Checked.Value AndAlso chkAttivitaPubblico.Checked.HasValue AndAlso chkAttivitaPubblico.Checked.Value = False
+
 		' An indeterminate answer disables both dependent options.
 		If chkAttivitaPubblico.Checked.HasValue = False Then
 			chkComuncazioneFiltro.Enabled = False
