@@ -8,7 +8,7 @@ Imports TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_3_old
 Public Class ctr75_Sezione_6_5_3_old
     Inherits ctrCompilazioneBase
 
-    Private chkCompartimentoAutonomo As CompilaCheckBox
+    Private WithEvents chkCompartimentoAutonomo As CompilaCheckBox
     Private WithEvents chkCompartimentoTM1 As CompilaCheckBox
     Private chkCompartimentoTM2TT As CompilaCheckBox
     Private chkComuncazioneFiltro As CompilaCheckBox
@@ -121,6 +121,7 @@ Public Class ctr75_Sezione_6_5_3_old
         derogaRequisitoSa.New_Load("V.6.5.3", "5.e")
         derogaPortaE30.New_Load("V.6.5.3", "5.f")
         derogaVieEsodoComuni.New_Load("V.6.5.3", "6")
+        SetDerogaCompartimentoDistinto()
     End Sub
 
     ''' <summary>
@@ -199,6 +200,10 @@ Public Class ctr75_Sezione_6_5_3_old
     ''' </summary>
     Private Sub chkComunicazionePertinenze_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCompartimentoTM1.CheckedChanged
         SetDerogaCompartimentoTM1()
+    End Sub
+
+    Private Sub chkCompartimentoAutonomo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkCompartimentoAutonomo.CheckedChanged
+        SetDerogaCompartimentoDistinto()
     End Sub
 
     Private Sub chkVieEsodoComuni_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkVieEsodoComuni.CheckedChanged
