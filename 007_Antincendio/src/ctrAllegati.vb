@@ -131,32 +131,35 @@ Public Class ctrAllegati
 
   ''' <summary>
   ''' Rebuilds the collection in list order, so the order of the optional attachments saved follows
-  ''' their position on screen. Errors are skipped, so a failing item does not stop the rest.
+  ''' their position on screen. Errors are logged and passed on to the caller.
   ''' </summary>
   Private Sub SalvaAllegati()
-    On Error Resume Next
+    Try
+      Dim alls As New AllegatiCollection
+      Dim s As Allegato = Nothing
+      Dim li As ListViewItem
+      For Each li In ListAllegati.Items
+        s = DirectCast(li.Tag, Allegato)
+        s.Allegato = li.Checked
+        If Not s.Obbligatorio Then
+          ' Only mandatory attachments keep their stored Ordine; optional ones are written with 0.
+          s.Ordine = 0
+        End If
+        alls.Add(s)
+      Next
 
-    Dim alls As New AllegatiCollection
-    Dim s As Allegato = Nothing
-    Dim li As ListViewItem
-    For Each li In ListAllegati.Items
-      s = DirectCast(li.Tag, Allegato)
-      s.Allegato = li.Checked
-      If Not s.Obbligatorio Then
-        ' Only mandatory attachments keep their stored Ordine; optional ones are written with 0.
-        s.Ordine = 0
-      End If
-      alls.Add(s)
-    Next
+      'cancella automaticamente quelli che mancano in ListAllegati
+      For Each a As Allegato In Allegati
+        If alls.Find(a.ID) Is Nothing Then
+          a.Delete()
+        End If
+      Next
 
-    'cancella automaticamente quelli che mancano in ListAllegati
-    For Each a As Allegato In Allegati
-      If alls.Find(a.ID) Is Nothing Then
-        a.Delete()
-      End If
-    Next
-
-    alls.WriteOnDB(Nothing)
+      alls.WriteOnDB(Nothing)
+    Catch ex As Exception
+      LogWriter.Log.WriteException(ex)
+      Throw
+    End Try
   End Sub
 
 
