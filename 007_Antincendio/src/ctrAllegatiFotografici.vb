@@ -295,6 +295,7 @@ Public Class ctrAllegatiFotografici
                 allegati.Add(a)
             Next
         Next
+        On Error GoTo 0
         allegati.WriteOnDB(Nothing)
     End Sub
     Private Sub SpostaSU()
@@ -427,7 +428,12 @@ Public Class ctrAllegatiFotografici
             Exit Sub
         End If
 
+        Err.Clear()
         RegistraAllegati()
+        If Err.Number <> 0 Then
+            LogWriter.Log.WriteException(Err.GetException())
+            Exit Sub
+        End If
 
         Dim a As String = StampaAllegati()
         If Not String.IsNullOrEmpty(a) AndAlso IO.File.Exists(a) Then
