@@ -10,6 +10,7 @@ Public Class ctrAllegato
 
 	Private mAllegato As Allegato
 	Private cartellaAllegati As String
+	Private fileRimosso As String
 
 	Public Shared Function MostraInForm(ByRef allegato As Allegato) As DialogResult
 		' Any error here makes the function return DialogResult.None.
@@ -112,17 +113,18 @@ Public Class ctrAllegato
 
 			' Duplicates are matched by file name alone, so a different file with the same name as
 			' one already in the attachments folder is refused too.
-			If File.Exists(link) Then
+			If File.Exists(link) AndAlso Not String.Equals(fileName, Me.fileRimosso, StringComparison.OrdinalIgnoreCase) Then
 				LogicalMessageBox.Show_Info("Il file selezionato risulta già allegato alla relazione")
 				Return
 			End If
 
 			' If the copy throws, On Error Resume Next moves on, and the check below reports the
 			' failure.
-			File.Copy(nomeLink, link)
+			File.Copy(nomeLink, link, True)
 
 			If File.Exists(link) Then
 				txtDoc.Text = fileName
+				Me.fileRimosso = Nothing
 			Else
 				LogicalMessageBox.Show_Errore("Errore nell'aggiunta dell'allegato alla relazione")
 			End If
@@ -131,8 +133,9 @@ Public Class ctrAllegato
 
 	Private Sub txtDoc_ButtonCustom2Click(sender As Object, _
 									 e As EventArgs) Handles txtDoc.ButtonCustom2Click
-		' Only the link is cleared. The copied file stays in the folder, so choosing it again is
-		' refused as a duplicate.
+		' Only the link is cleared. The copied file stays in the folder; its name is remembered so
+		' that it can be chosen again.
+		Me.fileRimosso = CStr(txtDoc.Text)
 		txtDoc.Text = String.Empty
 	End Sub
 
