@@ -189,6 +189,13 @@ Public Class ctrCaricoIncendioLegno
             Return False
         End If
 
+        ' The density list has no empty entry, so no choice reads as 0 rather than Nothing.
+        If cmbDensità.Enabled AndAlso cmbDensità.SelectedValue.GetValueOrDefault() = 0 Then
+            LOGICAL_ControlliBase.Helper.LogicalMessageBox.LogicalMessageBox.Show_Warning("Seleziona una densità del legno")
+            cmbDensità.Focus()
+            Return False
+        End If
+
         Return True
 
     End Function
