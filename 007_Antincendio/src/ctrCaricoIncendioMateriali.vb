@@ -312,6 +312,13 @@ Partial Public Class ctrCaricoIncendioMateriali
 
         On Error Resume Next
 
+        For i As Integer = 1 To GridMateriali.Griglia.RowCount
+            If Not IsNumeric(GridMateriali.Griglia(i, COL_MATERIALI.Quantita).CellValue) Then
+                LOGICAL_ControlliBase.Helper.LogicalMessageBox.LogicalMessageBox.Show_Warning("Quantità non valida alla riga " & i)
+                Return False
+            End If
+        Next
+
 
         Return True
 
