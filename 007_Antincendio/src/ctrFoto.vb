@@ -57,7 +57,7 @@ Partial Public Class ctrFoto
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
         txtCategoria.MaxLength = 255
-        txtCategoria.ValueMember = "ID"
+        txtCategoria.ValueMember = "Categoria"
         txtCategoria.DisplayMember = "Categoria"
         txtCategoria.IsRequired = True
         txtTitolo.MaxLength = 255
