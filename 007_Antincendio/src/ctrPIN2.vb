@@ -154,6 +154,7 @@ Partial Public Class ctrPIN2
         Me.ctrPIN2_A1.Nprotocollo.Text = Me.istanzaPIN2.NProtocollo
         Me.ctrPIN2_A1.Data_progetto2.Value = Me.istanzaPIN2.Data_progetto2
         Me.ctrPIN2_A1.Nprotocollo2.Text = Me.istanzaPIN2.Nprotocollo2
+        Me.ctrPIN2_A1.Attivita_Pin21.Text = Me.istanzaPIN2.Attivita_Pin21
         Me.ctrPIN2_A1.Attivita_Indirizzo.Text = Me.istanzaPIN2.Attivita_Indirizzo
         Me.ctrPIN2_A1.Attivita_Civico.Text = Me.istanzaPIN2.Attivita_Civico
         Me.ctrPIN2_A1.Attivita_CAP.Text = Me.istanzaPIN2.Attivita_CAP
