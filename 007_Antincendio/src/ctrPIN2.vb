@@ -240,7 +240,11 @@ Partial Public Class ctrPIN2
     ''' values they had in the record. Like the fill, it assumes istanzaPIN2 is not Nothing.
     ''' </summary>
     Private Sub LeggiCampiDalControllo()
+        ' Both boxes show the stored NProtocollo: an edit made only in ctrPIN2_A1 is carried into
+        ' ctrPersoneA1, whose box is what gets saved; ctrPIN2_A1 is then aligned to it.
+        If Me.ctrPersoneA1.NProtocollo.Text = Me.istanzaPIN2.NProtocollo Then Me.ctrPersoneA1.NProtocollo.Text = Me.ctrPIN2_A1.Nprotocollo.Text
         Me.istanzaPIN2.NProtocollo = Me.ctrPersoneA1.NProtocollo.Text
+        Me.ctrPIN2_A1.Nprotocollo.Text = Me.istanzaPIN2.NProtocollo
         Me.istanzaPIN2.ProvinciaVVF = Me.ctrPersoneA1.provinciaVVF.Text
         Me.istanzaPIN2.Sottoscritto_Cognome = Me.ctrPersoneA1.Sottoscritto_Cognome.Text
         Me.istanzaPIN2.Sottoscritto_Nome = Me.ctrPersoneA1.Sottoscritto_Nome.Text

@@ -201,6 +201,7 @@ Partial Public Class ctrPIN21
     Private Sub LeggiCampiDalControllo()
 
         ' 1° Parte --> del Progettista
+        If Me.ctrPIN21_A1.Nprotocollo.Text = istanzaPIN21.NProtocollo Then Me.ctrPIN21_A1.Nprotocollo.Text = ctrPersoneB1.NProtocollo.Text
         istanzaPIN21.NProtocollo = ctrPersoneB1.NProtocollo.Text
 
         istanzaPIN21.Progettista_Titolo = ctrPersoneB1.Progettista_Titolo.Text
@@ -254,9 +255,11 @@ Partial Public Class ctrPIN21
         istanzaPIN21.Data_progetto = Me.ctrPIN21_A1.Data_progetto.Value
 
         ' This overwrites the value taken from ctrPersoneB1.NProtocollo a few lines above, because
-        ' both boxes map to the same stored NProtocollo. If the two boxes differ, the one in
-        ' ctrPIN21_A1 is what gets saved.
+        ' both boxes map to the same stored NProtocollo. An edit made only in ctrPersoneB1 was
+        ' already carried into ctrPIN21_A1 above; if both boxes were edited, the one in
+        ' ctrPIN21_A1 is what gets saved, and ctrPersoneB1 is then aligned to it.
         istanzaPIN21.NProtocollo = Me.ctrPIN21_A1.Nprotocollo.Text
+        ctrPersoneB1.NProtocollo.Text = istanzaPIN21.NProtocollo
 
         istanzaPIN21.Data_progetto2 = Me.ctrPIN21_A1.Data_progetto2.Value
 
