@@ -53,6 +53,11 @@ Public Class ctrPIN4
             ' The fixed panels are still referenced by their fields, so they are added back below
             ' rather than created again.
             PanelContenuto.Controls.Clear()
+            If ctrPIN4_B1 IsNot Nothing Then
+                For Each vecchiaDeroga As ctrPIN4_B In ctrPIN4_B1
+                    vecchiaDeroga.Dispose()
+                Next
+            End If
         End If
 
         ' This count sizes the exemption panel array. ReLoad compares against it to decide whether
@@ -68,30 +73,30 @@ Public Class ctrPIN4
         If Not forzaRicaricaDeroghe Then
             ctrDelegante1 = New ctrDelegante
             ctrDelegante1.Dock = DockStyle.Top
-            ctrDelegante1.TabIndex = numDeroghe + 5
         End If
+        ctrDelegante1.TabIndex = numDeroghe + 5
         Me.PanelContenuto.Controls.Add(ctrDelegante1)
 
         If Not forzaRicaricaDeroghe Then
             ctrDiverso1 = New ctrDiverso
             ctrDiverso1.Dock = DockStyle.Top
-            ctrDiverso1.TabIndex = numDeroghe + 4
         End If
+        ctrDiverso1.TabIndex = numDeroghe + 4
         Me.PanelContenuto.Controls.Add(ctrDiverso1)
 
         If Not forzaRicaricaDeroghe Then
             ctrVersamento1 = New ctrVersamento
             ctrVersamento1.rendiConVariante()
             ctrVersamento1.Dock = DockStyle.Top
-            ctrVersamento1.TabIndex = numDeroghe + 3
         End If
+        ctrVersamento1.TabIndex = numDeroghe + 3
         Me.PanelContenuto.Controls.Add(ctrVersamento1)
 
         If Not forzaRicaricaDeroghe Then
             ctrPIN4_C1 = New ctrPIN4_C
             ctrPIN4_C1.Dock = DockStyle.Top
-            ctrPIN4_C1.TabIndex = numDeroghe + 2
         End If
+        ctrPIN4_C1.TabIndex = numDeroghe + 2
         Me.PanelContenuto.Controls.Add(ctrPIN4_C1)
 
         '<Tutto su deroghe>
