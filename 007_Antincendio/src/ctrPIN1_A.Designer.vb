@@ -870,7 +870,7 @@ Partial Class ctrPIN1_A
         Me.Attivita_CAP.Size = New System.Drawing.Size(106, 21)
         Me.Attivita_CAP.StileNumerico = LOGICAL_ControlliBase.Controlli.StileTestoNumerico.Nessuno
         Me.Attivita_CAP.TabIndex = 5
-        Me.Attivita_CAP.Text = "0"
+        Me.Attivita_CAP.Text = ""
         Me.Attivita_CAP.TipoArrotondamento = LOGICAL_ControlliBase.Controlli.TipoArrotondamento.Nessuno
         Me.Attivita_CAP.TipoInputTestuale = LOGICAL_ControlliBase.Controlli.TipoInputTesto.Testo
         Me.Attivita_CAP.ValoreMaxValidazione = 0.0R

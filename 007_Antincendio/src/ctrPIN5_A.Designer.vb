@@ -117,7 +117,7 @@ Partial Class ctrPIN5_A
         Me.Attivita_CAP.Size = New System.Drawing.Size(106, 21)
         Me.Attivita_CAP.StileNumerico = LOGICAL_ControlliBase.Controlli.StileTestoNumerico.Normale
         Me.Attivita_CAP.TabIndex = 5
-        Me.Attivita_CAP.Text = "0"
+        Me.Attivita_CAP.Text = ""
         Me.Attivita_CAP.TipoArrotondamento = LOGICAL_ControlliBase.Controlli.TipoArrotondamento.Nessuno
         Me.Attivita_CAP.TipoInputTestuale = LOGICAL_ControlliBase.Controlli.TipoInputTesto.Normale
         Me.Attivita_CAP.ValoreMaxValidazione = 0

@@ -135,7 +135,7 @@ Partial Class ctrPIN6_A
         Me.Attivita_CAP.Size = New System.Drawing.Size(106, 21)
         Me.Attivita_CAP.StileNumerico = LOGICAL_ControlliBase.Controlli.StileTestoNumerico.Float
         Me.Attivita_CAP.TabIndex = 3
-        Me.Attivita_CAP.Text = "0"
+        Me.Attivita_CAP.Text = ""
         Me.Attivita_CAP.TipoArrotondamento = LOGICAL_ControlliBase.Controlli.TipoArrotondamento.TroncaDecimali
         Me.Attivita_CAP.TipoInputTestuale = LOGICAL_ControlliBase.Controlli.TipoInputTesto.Libero
         Me.Attivita_CAP.ValoreMaxValidazione = 0
