@@ -146,7 +146,7 @@ Partial Class ctrPIN7_A
         Me.Attivita_CAP.Size = New System.Drawing.Size(106, 21)
         Me.Attivita_CAP.StileNumerico = LOGICAL_ControlliBase.Controlli.StileTestoNumerico.Normale
         Me.Attivita_CAP.TabIndex = 4
-        Me.Attivita_CAP.Text = "0"
+        Me.Attivita_CAP.Text = ""
         Me.Attivita_CAP.TipoArrotondamento = LOGICAL_ControlliBase.Controlli.TipoArrotondamento.Nessuno
         Me.Attivita_CAP.TipoInputTestuale = LOGICAL_ControlliBase.Controlli.TipoInputTesto.Alfanumerico
         Me.Attivita_CAP.ValoreMaxValidazione = 0
