@@ -162,6 +162,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN1_ValutazioneProgetto.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN1_ValutazioneProgetto.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN1_ValutazioneProgetto.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN1_ValutazioneProgetto.Registra()
 
         clPratica.ArchivioPIN.PIN2_SCIA.Impresa_RagioneSociale = Impresa_RagioneSociale.Text
         clPratica.ArchivioPIN.PIN2_SCIA.Impresa_Indirizzo = Impresa_Indirizzo.Text
@@ -172,6 +173,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN2_SCIA.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN2_SCIA.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN2_SCIA.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN2_SCIA.Registra()
 
         clPratica.ArchivioPIN.PIN3_RINNOVO_PERIODICO.Impresa_RagioneSociale = Impresa_RagioneSociale.Text
         clPratica.ArchivioPIN.PIN3_RINNOVO_PERIODICO.Impresa_Indirizzo = Impresa_Indirizzo.Text
@@ -182,6 +184,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN3_RINNOVO_PERIODICO.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN3_RINNOVO_PERIODICO.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN3_RINNOVO_PERIODICO.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN3_RINNOVO_PERIODICO.Registra()
 
         clPratica.ArchivioPIN.PIN4_DEROGA.Impresa_RagioneSociale = Impresa_RagioneSociale.Text
         clPratica.ArchivioPIN.PIN4_DEROGA.Impresa_Indirizzo = Impresa_Indirizzo.Text
@@ -192,6 +195,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN4_DEROGA.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN4_DEROGA.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN4_DEROGA.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN4_DEROGA.Registra()
 
         clPratica.ArchivioPIN.PIN5_RichiestaNOF.Impresa_RagioneSociale = Impresa_RagioneSociale.Text
         clPratica.ArchivioPIN.PIN5_RichiestaNOF.Impresa_Indirizzo = Impresa_Indirizzo.Text
@@ -202,6 +206,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN5_RichiestaNOF.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN5_RichiestaNOF.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN5_RichiestaNOF.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN5_RichiestaNOF.Registra()
 
         clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera.Impresa_RagioneSociale = Impresa_RagioneSociale.Text
         clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera.Impresa_Indirizzo = Impresa_Indirizzo.Text
@@ -212,6 +217,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN6_RichiestaVerificaCorsoDOpera.Registra()
 
         clPratica.ArchivioPIN.PIN7_Voltura.Impresa_RagioneSociale = Impresa_RagioneSociale.Text
         clPratica.ArchivioPIN.PIN7_Voltura.Impresa_Indirizzo = Impresa_Indirizzo.Text
@@ -222,6 +228,7 @@ Public Class ctrPersoneA
         clPratica.ArchivioPIN.PIN7_Voltura.Impresa_Telefono = Impresa_Telefono.Text
         clPratica.ArchivioPIN.PIN7_Voltura.Impresa_mail = Impresa_mail.Text
         clPratica.ArchivioPIN.PIN7_Voltura.Impresa_PEC = Impresa_PEC.Text
+        clPratica.ArchivioPIN.PIN7_Voltura.Registra()
     End Sub
 
     ''' <summary>
