@@ -288,7 +288,7 @@ Public Class ctrPratica
 
             Sezione.Value.Registra()
 
-            If (Sezione.Key = "0") Then Me.RegistraPratica()
+            If (Sezione.Key = String.Format("{0}|{1}", CInt(clPratica.Archivio.Pratica.Attivita), "0")) Then Me.RegistraPratica()
 
         Next
 
