@@ -260,7 +260,7 @@ Public Class ctrSelezionaStampa
         Dim righe As Integer = GrigliaDoc.RowCount
         Dim r As Integer = 1
         Do While r <= righe
-            GrigliaDoc.Item(r, 1).CellValue = checked
+            GrigliaDoc.Item(r, 1).CellValue = checked AndAlso Not GrigliaDoc.Righe(r - 1).Hidden
             r += 1
         Loop
     End Sub
@@ -565,9 +565,9 @@ Public Class ctrSelezionaStampa
                         Continue Do
                     End If
 
-                    ' One unchecked row leaves the header checkbox as it is, so only a fully
-                    ' checked grid makes it Checked.
-                    If Not GrigliaDoc.Item(r, 1).CellValue Then Exit Sub
+                    ' One unchecked row leaves the header checkbox as it is, so only a grid with
+                    ' every shown row checked makes it Checked (select-all leaves hidden rows unchecked).
+                    If Not GrigliaDoc.Item(r, 1).CellValue AndAlso Not GrigliaDoc.Righe(r - 1).Hidden Then Exit Sub
                     r += 1
                 Loop
 
