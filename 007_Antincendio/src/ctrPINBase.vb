@@ -142,7 +142,7 @@ Public Class ctrPINBase
 
     ' Painted on TableLayoutPanel1 rather than PanelContenuto, so the border can sit one pixel
     ' outside the panel's bounds.
-    e.Graphics.DrawRectangle(LOGICAL_Strumenti.clGlobal.Colori.PenBorder, PanelContenuto.Left - 1, PanelContenuto.Top - 1, PanelContenuto.Width + 2, PanelContenuto.Height + 2)
+    e.Graphics.DrawRectangle(LOGICAL_Strumenti.clGlobal.Colori.PenBorder, PanelContenuto.Left - 1, PanelContenuto.Top - 1, PanelContenuto.Width + 1, PanelContenuto.Height + 1)
   End Sub
 
 #End Region

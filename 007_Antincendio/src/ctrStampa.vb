@@ -53,7 +53,7 @@ Public Class ctrStampa
         On Error Resume Next
         ' The border sits one pixel outside pnlDoc on every side, so the panel's own painting
         ' never covers it.
-        e.Graphics.DrawRectangle(clGlobal.Colori.PenBorder, pnlDoc.Left - 1, pnlDoc.Top - 1, pnlDoc.Width + 2, pnlDoc.Height + 2)
+        e.Graphics.DrawRectangle(clGlobal.Colori.PenBorder, pnlDoc.Left - 1, pnlDoc.Top - 1, pnlDoc.Width + 1, pnlDoc.Height + 1)
     End Sub
 
 End Class
