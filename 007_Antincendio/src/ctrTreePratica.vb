@@ -71,7 +71,7 @@ Public Class ctrTreePratica
         Dim n As Node = SelectedNode
         MyBase.New_Load()
         If mantieniSelezione Then
-            Dim selezionato As Node = Albero.FindNodeByName(n.Name)
+            Dim selezionato As Node = If(n Is Nothing, Nothing, Albero.FindNodeByName(n.Name))
             If selezionato IsNot Nothing Then
                 Albero.SelectedNode = selezionato
                 SelectedNode.EnsureVisible()
