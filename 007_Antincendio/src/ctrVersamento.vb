@@ -76,6 +76,8 @@ Public Class ctrVersamento : Inherits LOGICAL_ControlliBase.Controlli.LogicalUse
         Me.Euro8_attivita.Visible = False
         Me.LogicalLabel8.Text = "attività non rientrante nell’all. I al DPR 01/08/2011 n.151"
         Me.LogicalLabel14.Text = "attività non rientrante nell’all. I al DPR 01/08/2011 n.151"
+        Me.LogicalLabel14.Visible = True
+        Me.Euro7_attivita.Visible = True
         Me.labelNota6.Visible = True
     End Sub
 
