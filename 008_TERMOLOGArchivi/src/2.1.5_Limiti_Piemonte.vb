@@ -85,9 +85,8 @@ Public Class clEphLimite_Piemonte_43_11965
     End Function
 
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-        ' A failing statement is skipped and the method goes on, so a field whose element cannot
-        ' be read keeps its current value.
-        On Error Resume Next
+        ' An element that cannot be read or converted raises an error to the caller, so no entry
+        ' is built from partial values.
 
         ' ReadElementString reads in sequence, so the element order here must match WriteXml:
         ' Classificazione, Livello, V, GG, ValoreLimite. Enums come back from their numeric text,
@@ -186,7 +185,6 @@ Public Class clULimite_Piemonte_43_11965
     ''' The element order must match WriteXml: Livello, TipoStruttura, ValoreLimite.
     ''' </summary>
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-        On Error Resume Next
 
         _Livello = reader.ReadElementString("Livello")
         _TipoStruttura = reader.ReadElementString("TipoStruttura")
@@ -320,11 +318,10 @@ Public Class clLimiti_Piemonte_43_11965
         Return 0.0
     End Function
     ''' <summary>
-    ''' Overwrites the file. If the writer cannot be created, the following calls fail in turn and
+    ''' Overwrites the file. If the writer cannot be created, an error is raised to the caller and
     ''' nothing is written.
     ''' </summary>
     Public Sub Salva()
-        On Error Resume Next
 
         Dim fs As New IO.StreamWriter(_pathFileXML)
         Dim writer As New XmlTextWriter(fs)
@@ -337,7 +334,6 @@ Public Class clLimiti_Piemonte_43_11965
     ''' A missing file leaves the current values as they are.
     ''' </summary>
     Public Sub Apri()
-        On Error Resume Next
 
         Dim fs As New IO.FileInfo(_pathFileXML)
         If fs.Exists = False Then
@@ -350,9 +346,12 @@ Public Class clLimiti_Piemonte_43_11965
 
         ' Entries are appended to the existing lists, so a second Apri duplicates them, and the
         ' lookups keep returning the first copies.
-        ReadXml(reader)
-        reader.Close()
-        rs.Close()
+        Try
+            ReadXml(reader)
+        Finally
+            reader.Close()
+            rs.Close()
+        End Try
 
     End Sub
 
@@ -361,7 +360,6 @@ Public Class clLimiti_Piemonte_43_11965
     End Function
 
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader)
-        On Error Resume Next
 
         ' Expected layout: Limiti, then Nome, EtaGlimite1 and EtaGlimite2, then all EPiLimite
         ' elements, then all ULimite elements.
