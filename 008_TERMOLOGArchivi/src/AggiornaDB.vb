@@ -25,7 +25,7 @@ Public Module AggiornaDB
 
         ' Contatore may be Nothing, so it is tested before Restart and Stop.
         If LogWriter.Contatore IsNot Nothing Then LogWriter.Contatore.Restart()
-        sqlce.Compact(clHelperDBSqlCE.getConnectionString(nomedb))
+        sqlce.Compact(Nothing)
 
         If Err.Number Then
             LogWriter.Log.WriteMessage(String.Format("ARCHIVI: compattazione KO [{0}]", Err.Description), TraceEventType.Information)
@@ -124,7 +124,7 @@ Public Module AggiornaDB
 
         Dim hasAggiornamenti As Boolean
         ' The same timestamp is written into every version row of this run.
-        Dim dataOggi As String = Format(Now, "MM/dd/yyyy hh:mm:ss")
+        Dim dataOggi As String = Format(Now, "MM/dd/yyyy HH:mm:ss")
         Dim connessione As New SqlServerCe.SqlCeConnection(getConnectionString(nomeSDF))
         connessione.Open()
 
@@ -581,7 +581,7 @@ Public Module AggiornaDB
         ' path.
         Dim relazioneVuota As Boolean = (nomeSDF = Programma.Nome_dbRelazioneVuota)
         Dim hasAggiornamenti As Boolean
-        Dim dataOggi As String = Format(Now, "MM/dd/yyyy hh:mm:ss")
+        Dim dataOggi As String = Format(Now, "MM/dd/yyyy HH:mm:ss")
         Dim connessione As New SqlServerCe.SqlCeConnection(getConnectionString(nomeSDF))
         connessione.Open()
 
@@ -844,10 +844,12 @@ Public Module AggiornaDB
         cmd = cnn.CreateCommand
         cmd.CommandText = "SELECT versione FROM Versioni WHERE Versione IS NOT NULL"
         rs = cmd.ExecuteReader
-        While rs.Read
-            res.Add(rs!versione.ToString)
-        End While
-        rs.Close()
+        If rs IsNot Nothing Then
+            While rs.Read
+                res.Add(rs!versione.ToString)
+            End While
+            rs.Close()
+        End If
 
         Return res
 
@@ -1008,6 +1010,7 @@ Public Module AggiornaDB
         Dim messaggi As New List(Of String)
         If Elementi.clCollezioneOpache.EliminaOrfani(Programma.Nome_db, strutture, strati, messaggi) Then
         End If
+        Return True
     End Function
 
     ''' <summary>
@@ -1049,7 +1052,7 @@ Public Module AggiornaDB
         Dim fileXLS As String = IO.Path.Combine(Programma.Folder_Archivi, "casaclima.xlsx")
         Dim fileSDF As String = IO.Path.Combine(Programma.Folder_Archivi, IO.Path.GetFileNameWithoutExtension(fileXLS) & ".sdf")
         If Not IO.File.Exists(fileSDF) AndAlso Programma.isLogicalInterno(False) Then PreparaDbMaterialiXLS(fileXLS, "casaclima_db")
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         ' The source file is read through its own connection, while the writes go through cmd
         ' inside trans on the archive connection.
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
@@ -1086,16 +1089,16 @@ Public Module AggiornaDB
         Dim trans As SqlServerCe.SqlCeTransaction = cmd.Connection.BeginTransaction(IsolationLevel.ReadCommitted)
         Try
             Dim fileQuery As String = IO.Path.Combine(Programma.Folder_Templates, "qry_impianti.txt")
-            If Not IO.File.Exists(fileQuery) Then Return False
-            Dim reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(fileQuery)
-            Do Until reader.EndOfStream
-                Dim riga As String = reader.ReadLine
-                If riga <> "" Then
-                    cmd.CommandText = riga
-                    cmd.ExecuteNonQuery()
-                End If
-            Loop
-            reader.Close()
+            If Not IO.File.Exists(fileQuery) Then trans.Rollback() : Return False
+            Using reader As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(fileQuery)
+                Do Until reader.EndOfStream
+                    Dim riga As String = reader.ReadLine
+                    If riga <> "" Then
+                        cmd.CommandText = riga
+                        cmd.ExecuteNonQuery()
+                    End If
+                Loop
+            End Using
             trans.Commit()
             ' The rows are already committed at this point. A failed delete is only logged and
             ' the step still counts as done.
@@ -1635,7 +1638,7 @@ Public Module AggiornaDB
         Dim fileXLS As String = IO.Path.Combine(Programma.Folder_Archivi, "ursa_ytong_isolmant.xlsx")
         Dim fileSDF As String = IO.Path.Combine(Programma.Folder_Archivi, IO.Path.GetFileNameWithoutExtension(fileXLS) & ".sdf")
         If Not IO.File.Exists(fileSDF) AndAlso Programma.isLogicalInterno(False) Then PreparaDbMaterialiXLS(fileXLS, "Foglio1")
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -1701,7 +1704,7 @@ Public Module AggiornaDB
         Dim trans As SqlServerCe.SqlCeTransaction = cmd.Connection.BeginTransaction(IsolationLevel.ReadCommitted)
         Try
             Dim fileComuni As String = IO.Path.Combine(Programma.Folder_INI, "comuni_c2.txt")
-            If Not IO.File.Exists(fileComuni) Then Return False
+            If Not IO.File.Exists(fileComuni) Then trans.Rollback() : Return False
             Dim righe As String() = IO.File.ReadAllLines(fileComuni)
             cmd.Transaction = trans
             ' The column is created inside the same transaction as the updates, so a rollback
@@ -1757,7 +1760,7 @@ Public Module AggiornaDB
         Dim fileXLS As String = IO.Path.Combine(Programma.Folder_Archivi, "casaclima_rev.xlsx")
         Dim fileSDF As String = IO.Path.Combine(Programma.Folder_Archivi, IO.Path.GetFileNameWithoutExtension(fileXLS) & ".sdf")
         If Not IO.File.Exists(fileSDF) AndAlso Programma.isLogicalInterno(False) Then PreparaDbMaterialiXLS(fileXLS, "casaclima_db")
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim sqlUpdate As String = "UPDATE [Materiali] SET [m]={1}, [lambdam]={2}, [MuA]={3}, [MuU]={4}, [IDCasaClima]={5}, [DataModifica]=GETDATE() WHERE GUID = '{0}'"
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
@@ -1878,7 +1881,7 @@ Public Module AggiornaDB
         ' PreparaDbGeneratori names its output after marca, which here already matches
         ' fileSDF.
         If Not IO.File.Exists(fileSDF) AndAlso Programma.isLogicalInterno(False) Then PreparaDbGeneratori(fileArchivio, "FONDITAL", 0)
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -1906,7 +1909,7 @@ Public Module AggiornaDB
             ' reads.
             If IO.File.Exists(IO.Path.Combine(Programma.Folder_Archivi, "DAIKIN.sdf")) Then IO.File.Move(IO.Path.Combine(Programma.Folder_Archivi, "DAIKIN.sdf"), fileSDF)
         End If
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -1929,7 +1932,7 @@ Public Module AggiornaDB
         Dim fileArchivio As String = IO.Path.Combine(Programma.Folder_Archivi, "ArchivioIMMERGAS.sdf")
         Dim fileSDF As String = IO.Path.Combine(Programma.Folder_Archivi, "IMMERGAS.sdf")
         If Not IO.File.Exists(fileSDF) AndAlso Programma.isLogicalInterno(False) Then PreparaDbGeneratori(fileArchivio, "IMMERGAS", 0)
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -1962,22 +1965,22 @@ Public Module AggiornaDB
         Dim fileViessmann As String = IO.Path.Combine(Programma.Folder_Archivi, "pannelli_viessmann.sdf")
         Dim sdfViessmann As String = IO.Path.Combine(Programma.Folder_Archivi, "VIESSMANN.sdf")
         If Not IO.File.Exists(sdfViessmann) AndAlso Programma.isLogicalInterno(False) Then PreparaDbPannelliFoto(fileViessmann, "VIESSMANN", 4553)
-        If Not IO.File.Exists(sdfViessmann) Then Return False
+        If Not IO.File.Exists(sdfViessmann) Then trans.Rollback() : Return False
 
         Dim fileFuturaSun As String = IO.Path.Combine(Programma.Folder_Archivi, "pannelli_futurasun.sdf")
         Dim sdfFuturaSun As String = IO.Path.Combine(Programma.Folder_Archivi, "FuturaSun.sdf")
         If Not IO.File.Exists(sdfFuturaSun) AndAlso Programma.isLogicalInterno(False) Then PreparaDbPannelliFoto(fileFuturaSun, "FuturaSun", 0)
-        If Not IO.File.Exists(sdfFuturaSun) Then Return False
+        If Not IO.File.Exists(sdfFuturaSun) Then trans.Rollback() : Return False
 
         Dim fileVGS As String = IO.Path.Combine(Programma.Folder_Archivi, "pannelli_VGS.sdf")
         Dim sdfVGS As String = IO.Path.Combine(Programma.Folder_Archivi, "VGS Italian PV Solutions.sdf")
         If Not IO.File.Exists(sdfVGS) AndAlso Programma.isLogicalInterno(False) Then PreparaDbPannelliFoto(fileVGS, "VGS Italian PV Solutions", 0)
-        If Not IO.File.Exists(sdfVGS) Then Return False
+        If Not IO.File.Exists(sdfVGS) Then trans.Rollback() : Return False
 
         Dim fileGeosolar As String = IO.Path.Combine(Programma.Folder_Archivi, "pannelli_geosolar.sdf")
         Dim sdfGeosolar As String = IO.Path.Combine(Programma.Folder_Archivi, "GEOSOLAR.sdf")
         If Not IO.File.Exists(sdfGeosolar) AndAlso Programma.isLogicalInterno(False) Then PreparaDbPannelliFoto(fileGeosolar, "GEOSOLAR", 0)
-        If Not IO.File.Exists(sdfGeosolar) Then Return False
+        If Not IO.File.Exists(sdfGeosolar) Then trans.Rollback() : Return False
 
         Dim cnnViessmann As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(sdfViessmann)
         Dim cnnFuturaSun As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(sdfFuturaSun)
@@ -2023,7 +2026,7 @@ Public Module AggiornaDB
             PreparaDbPannelliFoto(fileFoto, "ATAG Italia srl", 0)
             If IO.File.Exists(IO.Path.Combine(Programma.Folder_Archivi, "ATAG Italia srl.sdf")) Then IO.File.Move(IO.Path.Combine(Programma.Folder_Archivi, "ATAG Italia srl.sdf"), sdfFoto)
         End If
-        If Not IO.File.Exists(sdfFoto) Then Return False
+        If Not IO.File.Exists(sdfFoto) Then trans.Rollback() : Return False
 
         Dim fileTermici As String = IO.Path.Combine(Programma.Folder_Archivi, "atag_ST.sdf")
         Dim sdfTermici As String = IO.Path.Combine(Programma.Folder_Archivi, "ATAG st.sdf")
@@ -2031,7 +2034,7 @@ Public Module AggiornaDB
             PreparaDbPannelliTermici(fileTermici, "ATAG Italia srl", 0)
             If IO.File.Exists(IO.Path.Combine(Programma.Folder_Archivi, "ATAG Italia srl.sdf")) Then IO.File.Move(IO.Path.Combine(Programma.Folder_Archivi, "ATAG Italia srl.sdf"), sdfTermici)
         End If
-        If Not IO.File.Exists(sdfTermici) Then Return False
+        If Not IO.File.Exists(sdfTermici) Then trans.Rollback() : Return False
 
         Dim cnnFoto As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(sdfFoto)
         Dim cnnTermici As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(sdfTermici)
@@ -2155,7 +2158,7 @@ Public Module AggiornaDB
             PreparaDbGeneratori(fileArchivio, "", 7125)
             If IO.File.Exists(IO.Path.Combine(Programma.Folder_Archivi, "a.sdf")) Then IO.File.Move(IO.Path.Combine(Programma.Folder_Archivi, "a.sdf"), fileSDF)
         End If
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -2401,6 +2404,8 @@ Public Module AggiornaDB
             LogWriter.Log.WriteException(ex)
             trans.Rollback()
             Return False
+        Finally
+            cmd.Transaction = Nothing
         End Try
     End Function
 
@@ -2429,6 +2434,8 @@ Public Module AggiornaDB
             LogWriter.Log.WriteException(ex)
             trans.Rollback()
             Return False
+        Finally
+            cmd.Transaction = Nothing
         End Try
     End Function
 
@@ -2444,7 +2451,7 @@ Public Module AggiornaDB
             PreparaDbMateriali(fileArchivio, "TERMOLOG", 7355)
             IO.File.Move(IO.Path.Combine(Programma.Folder_Archivi, "TERMOLOG.sdf"), fileSDF)
         End If
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -2538,6 +2545,8 @@ Public Module AggiornaDB
             LogWriter.Log.WriteException(ex)
             trans.Rollback()
             Return False
+        Finally
+            cmd.Transaction = Nothing
         End Try
     End Function
 
@@ -2550,7 +2559,7 @@ Public Module AggiornaDB
         Dim fileArchivio As String = IO.Path.Combine(Programma.Folder_Archivi, "ArchivioMATERIALI.sdf")
         Dim fileSDF As String = IO.Path.Combine(Programma.Folder_Archivi, "Rockwool Italia s.p.a..sdf")
         If Not IO.File.Exists(fileSDF) AndAlso Programma.isLogicalInterno(False) Then PreparaDbMateriali(fileArchivio, "Rockwool Italia s.p.a.", 0)
-        If Not IO.File.Exists(fileSDF) Then Return False
+        If Not IO.File.Exists(fileSDF) Then trans.Rollback() : Return False
         Dim cnn As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnection(fileSDF)
         Try
             cmd.Transaction = trans
@@ -2924,17 +2933,20 @@ Public Module AggiornaDB
         Dim cmd As SqlServerCe.SqlCeCommand
         Dim cnn As New SqlServerCe.SqlCeConnection(clHelperDBSqlCE.getConnectionString("C:\Users\devuser\Downloads\Generatori 224.sdf"))
         cnn.Open()
-        cmd = cnn.CreateCommand
-        Dim tabella As DataTable = RensaTra.Excel.CSVReader.Excel_toTable(fileCSV, ";", True)
-        If tabella.Rows.Count = 0 Then Exit Sub
-        Dim sqlUpdate As String = "UPDATE Caldaie SET kem={0}, fpren={1},fpnren={2} WHERE Marca='{3}' AND Modello='{4}'"
-        Dim sql As String
-        For Each riga As DataRow In tabella.Rows
-            sql = String.Format(sqlUpdate, riga("kem"), riga("fpren"), riga("fpnren"), riga("gestore").ToString.Replace("'", "''"), riga("Territorio").ToString.Replace("'", "''"))
-            cmd.CommandText = sql
-            cmd.ExecuteNonQuery()
-        Next
-        cnn.Close()
+        Try
+            cmd = cnn.CreateCommand
+            Dim tabella As DataTable = RensaTra.Excel.CSVReader.Excel_toTable(fileCSV, ";", True)
+            If tabella.Rows.Count = 0 Then Exit Sub
+            Dim sqlUpdate As String = "UPDATE Caldaie SET kem={0}, fpren={1},fpnren={2} WHERE Marca='{3}' AND Modello='{4}'"
+            Dim sql As String
+            For Each riga As DataRow In tabella.Rows
+                sql = String.Format(sqlUpdate, riga("kem"), riga("fpren"), riga("fpnren"), riga("gestore").ToString.Replace("'", "''"), riga("Territorio").ToString.Replace("'", "''"))
+                cmd.CommandText = sql
+                cmd.ExecuteNonQuery()
+            Next
+        Finally
+            cnn.Close()
+        End Try
     End Sub
 
 End Module
