@@ -133,7 +133,7 @@ Namespace Antincendio
             Get
                 Dim campi As UInteger = 0
                 If Luogo.HasValue Then campi += 1
-                If Luogo.HasValue AndAlso Luogo.Value = TIPO_LUOGO_elementi_8.altro Then campi += 1
+                If Luogo.HasValue AndAlso Luogo.Value = TIPO_LUOGO_elementi_8.altro AndAlso Not String.IsNullOrEmpty(Descrizione) Then campi += 1
                 ' REI and Reazione are counted only for non-"altro" locations, so filled counts
                 ' stay in step with CountCampi.
                 If Luogo.HasValue AndAlso Luogo.Value <> TIPO_LUOGO_elementi_8.altro Then
