@@ -124,8 +124,7 @@ Namespace Antincendio
     End Sub
 
     ''' <summary>
-    ''' Any exception here is only written to the trace and is not rethrown, so a failed write gives
-    ''' the caller no signal.
+    ''' Any exception here is written to the trace and then rethrown to the caller.
     ''' </summary>
     Public Overrides Sub WriteOnDB(chiudiConnessione As Boolean, cmd As SqlCeCommand)
 
@@ -141,6 +140,7 @@ Namespace Antincendio
 
       Catch ex As Exception
         Trace.WriteLine("Allegato.WriteOnDB() - " & ex.Message)
+        Throw
       End Try
 
     End Sub
