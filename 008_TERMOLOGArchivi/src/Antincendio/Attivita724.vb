@@ -175,7 +175,7 @@ Public Class CompilazioneSezione74_5_2_3
         Get
             Dim C As UInteger = 0
             If Me.Luogo.HasValue Then C += 1
-            If Me.Luogo.HasValue AndAlso Me.Luogo = TIPO_LUOGO_elementi.altro Then C += 1
+            If Me.Luogo.HasValue AndAlso Me.Luogo = TIPO_LUOGO_elementi.altro AndAlso Not String.IsNullOrEmpty(Me.Descrizione) Then C += 1
             ' REI and Reazione are counted only under the same condition that makes CountCampi
             ' require them, so filled never exceeds required.
             If Me.Luogo.HasValue AndAlso Me.Luogo <> TIPO_LUOGO_elementi.altro Then
@@ -191,7 +191,7 @@ Public Class CompilazioneSezione74_5_2_3
     Public Overrides Sub FromJSON(json As String)
         Dim Dati As CompilazioneSezione74_5_2_3 = LOGICAL_Strumenti.Utility.Json.Json.Deserialize(json, GetType(CompilazioneSezione74_5_2_3))
         Me.Luogo = Dati.Luogo
-        ' Descrizione is restored here even though the counts never test it.
+        ' Descrizione is restored here; the filled count tests it when Luogo is altro.
         Me.Descrizione = Dati.Descrizione
         Me.REI = Dati.REI
         Me.Reazione = Dati.Reazione
