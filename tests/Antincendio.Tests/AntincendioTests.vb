@@ -104,6 +104,21 @@ Public Class PraticaAntincendioTests
         Assert.Equal(TERMOLOG.Archivi.Antincendio.CompilazioneSezione75_6_5_2.TIPO_REQUISITO_REI.R60, carico.ClasseREI)
     End Sub
 
+    ' The same compartment with 20 m2 of exposed laminated conifer wood (450 kg/m3): the first
+    ' calculation chars it for the time of the current qf,d (714 asks for 60 min), so
+    ' 20 * 450 * 0.7 * 60 / 1000 = 378 kg are added and qf,d,tot = 0.816 * (700000 + 378 * 14) / 800.
+    <Fact>
+    Public Sub CaricoIncendio_LegnoEspostoAlPrimoCalcolo()
+        Dim carico = CaricoDiProva()
+        carico.Legno = True
+        carico.TipoLegno = TERMOLOG.Archivi.Antincendio.CaricoIncendio.TIPO_LEGNO.ConifereLaminato
+        carico.SuperficieLegno = 20
+        carico.DensitàLegno = 450
+        carico.Calcola()
+        Assert.Equal(378.0F, carico.Peso, 1)
+        Assert.Equal(719.4F, carico.qf_d_tot, 1)
+    End Sub
+
     ' The fire-load report is written from its shipped template with the computed values in its fields and table.
     <Fact>
     Public Sub CaricoIncendio_RelazioneScritta()

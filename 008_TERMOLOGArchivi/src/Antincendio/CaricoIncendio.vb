@@ -503,8 +503,7 @@ Namespace Antincendio
         ''' The base write keeps the connection open, so the analyses can be written on it
         ''' afterwards. The analysis rows for this ID are deleted and then inserted again with ID 0.
         ''' IDAnalisi is taken from ID after the base write, so a new record links its analyses to
-        ''' the key it was just given. Any exception is only traced, so the caller is not told about
-        ''' a partial write.
+        ''' the key it was just given. Any exception is traced and then passed on to the caller.
         ''' </summary>
         Public Overrides Sub WriteOnDB(ByVal chiudiConnessione As Boolean, ByVal cmd As SqlCeCommand)
             Try
@@ -518,6 +517,7 @@ Namespace Antincendio
                 Next
             Catch ex As Exception
                 Trace.WriteLine("CaricoIncendio.WriteOnDB() - " & ex.Message)
+                Throw
             End Try
         End Sub
 
@@ -563,11 +563,14 @@ Namespace Antincendio
             _qf_tot = 0
             _qf_d_tot = 0
             If Superficie > 0 Then
-                ' Reads the field, not AnalisiCaricoIncendio, so the lazy load in that getter is
-                ' not run here. Only analyses already loaded or assigned are summed.
-                For Each an As CaricoIncendioAnalisi In _AnalisiCaricoIncendio
+                ' Reads through AnalisiCaricoIncendio, so the lazy load in that getter runs here
+                ' when the collection was not built yet.
+                For Each an As CaricoIncendioAnalisi In AnalisiCaricoIncendio
                     _qf += an.Totale
                 Next
+
+                ' Tempo, used by Peso, reads qf_d, so it is set here from the current total.
+                _qf_d = delta_q1 * delta_q2 * delta_qn * qf / Superficie
 
                 If Legno Then
                     ' At this point qf still holds the area total, not yet divided by Superficie.
