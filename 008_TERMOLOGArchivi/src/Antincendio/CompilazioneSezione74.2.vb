@@ -84,7 +84,7 @@ Namespace Antincendio
                 If (AccessoEsterno = True AndAlso Larghezza = TIPO_LARGHEZZA_PORTA.piu09 AndAlso PorteClasse0 = False) OrElse (AccessoEsterno = False AndAlso Larghezza = TIPO_LARGHEZZA_PORTA.piu09 AndAlso Resistenza = TIPO_EI.EI_15) Then
                     If AltreModalita.HasValue Then CountCampiCompilati += 1
                 End If
-                If AltreModalita Then CountCampiCompilati += 1
+                If AltreModalita AndAlso Not String.IsNullOrEmpty(DescrizioneAccesso) Then CountCampiCompilati += 1
             End Get
         End Property
         ''' <summary>
