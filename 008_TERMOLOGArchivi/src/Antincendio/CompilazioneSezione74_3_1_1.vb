@@ -55,12 +55,13 @@ Public Class CompilazioneSezione74_3_1_1
 
     Public Overrides ReadOnly Property CountCampiCompilati As UInteger
         Get
-            ' Starts at 1 and never checks Descrizione, so a blank section reports 1 filled.
-            Dim count As UInteger = 1
+            Dim count As UInteger = 0
             If Luogo IsNot Nothing Then count += 1
-            ' REI and Classe count only when Luogo is Altro. Aperture and Integrative count
-            ' whatever the location.
-            If Luogo = TIPO_LUOGO_INSTALLAZIONE.Altro Then
+            ' The same gates as CountCampi: Descrizione counts only when Luogo is Altro, REI and
+            ' Classe only when Luogo is Pareti. Aperture and Integrative count whatever the
+            ' location.
+            If Luogo = TIPO_LUOGO_INSTALLAZIONE.Altro AndAlso Not String.IsNullOrEmpty(Descrizione) Then count += 1
+            If Luogo = TIPO_LUOGO_INSTALLAZIONE.Pareti Then
                 If REI IsNot Nothing Then count += 1
                 If Classe IsNot Nothing Then count += 1
             End If
