@@ -67,21 +67,23 @@ Namespace Antincendio
 
         Public Overrides ReadOnly Property CountCampiCompilati As UInteger
             Get
-                ' The count starts at 1, so a section with no answers still reports one filled
-                ' field.
-                Dim tot As UInteger = 1
+                ' The count starts at 0, so a section with no answers reports no filled field.
+                Dim tot As UInteger = 0
                 If Luogo.HasValue Then
                     tot += 1
                 End If
-                ' REI and Classe are counted only while Luogo is Altro. A value left over from an
-                ' earlier choice of Altro stops counting once the place changes.
-                If Luogo.HasValue AndAlso Luogo = TIPO_LUOGO_INSTALLAZIONE4.Altro Then
+                ' REI and Classe are counted only while Luogo is not Altro, and Descrizione only
+                ' while it is Altro. A value left over from an earlier choice stops counting once
+                ' the place changes.
+                If Luogo.HasValue AndAlso Luogo <> TIPO_LUOGO_INSTALLAZIONE4.Altro Then
                     If REI.HasValue Then
                         tot += 1
                     End If
                     If Classe.HasValue Then
                         tot += 1
                     End If
+                ElseIf Luogo.HasValue AndAlso Not String.IsNullOrEmpty(Descrizione) Then
+                    tot += 1
                 End If
                 If Aperture.HasValue Then
                     tot += 1
