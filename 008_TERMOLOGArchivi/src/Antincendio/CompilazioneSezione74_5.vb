@@ -200,7 +200,7 @@ Namespace Antincendio
                     tot += 3
                 End If
                 '        - oppure da materiali incombustibili (schermature in lamina metallica o in cartongesso con luce libera inferiore a 80 cm di spessore);
-                If Materiali.HasValue AndAlso Materiali.Value Then
+                If Tubiradianti.HasValue AndAlso Tubiradianti.Value AndAlso Materiali.HasValue AndAlso Materiali.Value Then
                     tot += 1
                 End If
                 Return tot
@@ -227,9 +227,9 @@ Namespace Antincendio
                     End If
                 End If
                 '        - oppure da materiali incombustibili (schermature in lamina metallica o in cartongesso con luce libera inferiore a 80 cm di spessore);
-                If Materiali.HasValue AndAlso Materiali.Value Then
-                    ' Distanza depends only on Materiali being True. It does not depend on
-                    ' Tubiradianti.
+                If Tubiradianti.HasValue AndAlso Tubiradianti.Value AndAlso Materiali.HasValue AndAlso Materiali.Value Then
+                    ' Distanza counts when both Tubiradianti and Materiali are True, matching
+                    ' the +1 in CountCampi.
                     If Distanza.HasValue Then
                         tot += 1
                     End If
