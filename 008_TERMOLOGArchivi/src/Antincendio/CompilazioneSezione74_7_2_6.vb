@@ -83,6 +83,8 @@ Public Class CompilazioneSezione74_7_2_6
 	''' <returns></returns>
 	Public Overrides ReadOnly Property CountCampiCompilati As UInteger
 		Get
+			' Starts at 1 for Aperture: the panel enables it only when the gas density is above 0.8,
+			' and a disabled box stores no answer, so it is taken as given.
 			Dim count As UInteger = 1
 
 			'Comunicazione
@@ -100,7 +102,7 @@ Public Class CompilazioneSezione74_7_2_6
 			If Me.AltreModalita IsNot Nothing Then
 				count += 1
 			End If
-			If Me.AltreModalita IsNot Nothing AndAlso Me.AltreModalita Then
+			If Me.AltreModalita IsNot Nothing AndAlso Me.AltreModalita AndAlso Not String.IsNullOrEmpty(Me.Descrizione) Then
 				'Descrizione
 				count += 1
 			End If
