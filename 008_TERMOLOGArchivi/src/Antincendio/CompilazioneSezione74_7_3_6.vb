@@ -89,7 +89,9 @@ Public Class CompilazioneSezione74_7_3_6
 			End If
 			If Me.AltreModalita IsNot Nothing AndAlso Me.AltreModalita Then
 				'Descrizione
-				count += 1
+				If Not String.IsNullOrWhiteSpace(Me.Descrizione) Then
+					count += 1
+				End If
 			End If
 
 			Return count
