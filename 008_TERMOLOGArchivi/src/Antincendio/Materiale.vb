@@ -105,6 +105,7 @@ Namespace Antincendio
 			' ones still run.
 			On Error Resume Next
 			MyBase.RiempiParametri(params)
+			params("@UM").Value = CByte(UM)
 			params("@PotCal").Value = PotereCalorifico
 			params("@Fr80").Value = Frattile
 		End Sub
@@ -114,6 +115,7 @@ Namespace Antincendio
 			' Column names are compared lower-cased; any column not handled here is passed to the
 			' base class.
 			Select Case nome.ToLower
+				Case "um" : Me.UM = CType(CInt(value), UM_MATERIALE)
 				Case "potcal" : Me.PotereCalorifico = CSng(value)
 				Case "fr80" : Me.Frattile = CSng(value)
 				Case Else : MyBase.LeggiParametro(nome, value)
