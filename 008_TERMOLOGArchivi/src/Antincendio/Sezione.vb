@@ -164,7 +164,7 @@ Namespace Antincendio
             End Get
         End Property
 
-        Public ReadOnly Property PercentualeCompletamento(Optional sezioni As SezioniCollection = Nothing) As Single
+        Public ReadOnly Property PercentualeCompletamento(sezioni As SezioniCollection) As Single
             Get
                 If Me.Attiva = False Then Return 0
                 ' With sezioni left as Nothing this uses the database-backed counts.
@@ -441,12 +441,14 @@ Namespace Antincendio
                     Remove(i, True)
                 Next
             End If
+            Dim nPrima As Integer = Me.Count
             If Me.Contains(item) Then
                 MyBase.Remove(item)
             Else
                 ' Covers a different instance of the same row by matching on ID.
                 MyBase.Remove(Me.Find(item.ID))
             End If
+            Return Me.Count < nPrima
         End Function
 
         ''' <summary>
@@ -455,8 +457,21 @@ Namespace Antincendio
         Public Function SettaAttiva(attiva As Boolean) As Boolean
             ' Without a connection nothing is updated.
             If Me.Connection Is Nothing Then Return False
-            Dim q As String = Query.Query.UpdateQuery(Me.NomeTabella, "Attiva = " & IIf(attiva, "1", "0"), String.Empty)
-            Dim nRecord As Integer = Me.Connection.Esegui(q, True)
+            If Me.Count = 0 Then Return True
+            ' Only the rows of the sections in the list are updated, matched by GUID.
+            Dim guids As String = String.Join(",", Enumerable.Range(0, Me.Count).Select(Function(i) "@g" & i))
+            Dim q As String = Query.Query.UpdateQuery(Me.NomeTabella, "Attiva = " & IIf(attiva, "1", "0"), "GUID IN (" & guids & ")")
+            Dim nRecord As Integer
+            Try
+                Using cmd = Me.Connection.Comando(q)
+                    For i = 0 To Me.Count - 1
+                        cmd.Parameters.Add("@g" & i, SqlDbType.NVarChar, 68).Value = Me(i).GUID
+                    Next
+                    nRecord = cmd.ExecuteNonQuery()
+                End Using
+            Finally
+                Me.Connection.Chiudi()
+            End Try
             ' Success means the number of affected rows equals the number of sections in the list.
             Return (nRecord = Me.Count)
         End Function
