@@ -213,9 +213,9 @@ Public Class Ascensore
     ''' fresh instance with ReadXml. Only the fields those two methods handle are carried over.
     ''' </summary>
     Public Function Clone() As Object Implements System.ICloneable.Clone
-        ' GetTempFileName creates a file, and appending ".xml" gives a second, different path.
-        ' Only that second path is written, read and deleted here.
-        Dim nome$ = System.IO.Path.GetTempFileName() & ".xml"
+        ' GetTempFileName creates an empty file, and that same path is written, read and
+        ' deleted here.
+        Dim nome$ = System.IO.Path.GetTempFileName()
         ' After any failing step, execution goes on with the next one. The returned object may
         ' then hold only the fields read before the failure, with constructor defaults for the
         ' rest.
@@ -226,6 +226,7 @@ Public Class Ascensore
         Dim nuovo As Ascensore = New Ascensore
         Dim rd As System.IO.StreamReader = New System.IO.StreamReader(nome)
         Dim wr As XmlTextReader = New XmlTextReader(rd)
+        wr.MoveToContent()
         nuovo.ReadXml(wr)
         wr.Close()
         rd.Close()
@@ -285,10 +286,10 @@ Public Class Ascensore
             Me.Chi = Val(Trim(reader.ReadElementString("Chi")))
             Me.E_a_altri_d = Val(Trim(reader.ReadElementString("E_a_altri_d")))
             Me.AnnoInstallazione = Trim(reader.ReadElementString("AnnoInstallazione"))
-            ' Unlike the Str/Val fields, Potenza is written and read through the default
-            ' string conversion, which follows the current culture. A value saved as "2,5"
-            ' under one locale may read differently under another.
-            Me.Potenza = Trim(reader.ReadElementString("Potenza"))
+            ' Unlike the Str/Val fields, Potenza is written through the default string
+            ' conversion, which follows the current culture. On reading, a "," separator is
+            ' taken as "." so "2,5" and "2.5" give the same value under any locale.
+            Me.Potenza = Val(Replace(Trim(reader.ReadElementString("Potenza")), ",", "."))
             Me.CodiceCatasto = Trim(reader.ReadElementString("CodiceCatasto"))
             Me.AnnoUltimaManutenzione = Trim(reader.ReadElementString("AnnoUltimaManutenzione"))
             Me.Marca = reader.ReadElementString("Marca")
