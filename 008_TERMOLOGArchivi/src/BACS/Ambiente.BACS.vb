@@ -620,7 +620,7 @@ Namespace BACS
                     ControlloPortataAmbienti = E_CONTROLLO_PORTATA_AMBIENTI.Tempo
                     ControlloTtuttaria = E_CONTROLLO_T_TUTTARIA.Continuo
                     ControlloTmisto = E_CONTROLLO_T_MISTO.Coordinato
-                    ControlloPortataEsterna = E_CONTROLLO_PORTATA.Tempo
+                    ControlloPortataEsterna = E_CONTROLLO_PORTATA.Fissa
                     ControlloPortataUTA = E_CONTROLLO_PORTATA_UTA.Tempo
                     ControlloAntiGhiaccio = E_CONTROLLO_ANTI_GHIACCIO.Con
                     ControlloRecuperatore = E_CONTROLLO_RECUPERATORE.Con
