@@ -62,7 +62,7 @@ Public Class BACS_L
     ''' </summary>
     Public Shared Function E_CONTROLLO_NATURALE_ToClasse(E As E_CONTROLLO_NATURALE, residenziale As Boolean) As BACS.E_CLASSE_BACS
         Select Case E
-            Case E_CONTROLLO_NATURALE.Manuale : Return IIf(residenziale, BACS.E_CLASSE_BACS.D, BACS.E_CLASSE_BACS.C)
+            Case E_CONTROLLO_NATURALE.Manuale : Return IIf(residenziale, BACS.E_CLASSE_BACS.C, BACS.E_CLASSE_BACS.D)
             Case E_CONTROLLO_NATURALE.PerLocale : Return IIf(residenziale, BACS.E_CLASSE_BACS.B, BACS.E_CLASSE_BACS.C)
             Case E_CONTROLLO_NATURALE.OnOff : Return BACS.E_CLASSE_BACS.B
             Case E_CONTROLLO_NATURALE.Regolazione : Return BACS.E_CLASSE_BACS.A
