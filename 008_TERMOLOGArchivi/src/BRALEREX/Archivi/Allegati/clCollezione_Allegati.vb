@@ -69,8 +69,9 @@ Public Class clCollezione_Allegati
             nuovo = Path.Combine(folder, "Allegati\" & filename)
 
             filename = Path.Combine(folder, filename)
+            Err.Clear()
             File.Copy(filename, nuovo)
-            File.Delete(filename)
+            If Err.Number = 0 Then File.Delete(filename)
 
         Next
     End Sub
@@ -81,7 +82,6 @@ Public Class clCollezione_Allegati
 #Region "Salvataggio"
 
     Public Sub Salva(ByVal nomefile As String)
-        On Error Resume Next
         Dim filestr As New StreamWriter(nomefile)
         Dim XMLfile As New XmlTextWriter(filestr)
         WriteXml(XMLfile)
