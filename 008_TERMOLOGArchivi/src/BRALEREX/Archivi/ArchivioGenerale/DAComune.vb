@@ -419,12 +419,14 @@ Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
             ' display something.
             If idProvincia = 0 Then Return "-"
             Dim prov As DataRow = GetProvincia(nomeDB, idProvincia)
+            If prov Is Nothing Then Return "-"
             Return prov.Item("Sigla").ToString
         End Function
 
         Public Shared Function GetSiglaProvincia(ByRef ConnectionDB As SqlCeConnection, ByVal idProvincia As Integer) As String
             If idProvincia = 0 Then Return "-"
             Dim prov As DataRow = GetProvincia(ConnectionDB, idProvincia)
+            If prov Is Nothing Then Return "-"
             Return prov.Item("Sigla").ToString
         End Function
 
@@ -433,6 +435,7 @@ Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
             ' An empty sigla returns an empty name without querying the database.
             If sigla = "" Then Return ""
             Dim prov As DataRow = GetProvincia(nomeDB, sigla)
+            If prov Is Nothing Then Return ""
             ' TABLE_NAME_PROV is read here as a column name, because the province name column is
             ' also called "Provincia". Renaming the constant would break this read.
             Return prov.Item(TABLE_NAME_PROV).ToString
@@ -441,6 +444,7 @@ Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
         Public Shared Function GetNomeProvincia(ByRef ConnectionDB As SqlCeConnection, ByVal sigla As String) As String
             If sigla = "" Then Return ""
             Dim prov As DataRow = GetProvincia(ConnectionDB, sigla)
+            If prov Is Nothing Then Return ""
             ' TABLE_NAME_PROV is used as the column name here, the same way as in the other
             ' overload.
             Return prov.Item(TABLE_NAME_PROV).ToString
@@ -500,7 +504,7 @@ Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
         Public Shared Function GetProvince(ByVal nomeDB As String, ByVal nomeRegione As String) As DataTable
             ' The region name is resolved to its ID first, then the ID overload does the actual
             ' read.
-            Dim idRegione As Integer = GetIDRegioneFromNome(nomeDB, ControlliStringhe.controlloStringaDaRegistrare(nomeRegione, False))
+            Dim idRegione As Integer = GetIDRegioneFromNome(nomeDB, nomeRegione)
             Return GetProvince(nomeDB, idRegione)
         End Function
 
@@ -678,6 +682,7 @@ Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
             ' Reads the region name for a given ID.
             Dim query As String = String.Format("SELECT Regione FROM {0} WHERE IDRegione = {1}", TABLE_NAME_REG, idRegione)
             Dim strID As Object = DA.SelectObject(query)
+            If strID Is Nothing Then Return String.Empty
 
             Return strID.ToString
         End Function
@@ -688,6 +693,7 @@ Namespace Global.TERMOLOG.Archivi.ArchivioGenerale
             ' Reads the region's Codice column, not its name.
             Dim query As String = String.Format("SELECT Codice FROM {0} WHERE IDRegione = {1}", TABLE_NAME_REG, idRegione)
             Dim strID As Object = DA.SelectObject(query)
+            If strID Is Nothing Then Return String.Empty
 
             Return strID.ToString
         End Function
