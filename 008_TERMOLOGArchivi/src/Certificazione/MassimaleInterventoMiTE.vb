@@ -122,7 +122,6 @@ Public Class MassimaleInterventoMiTE
         ' A read that fails skips only that assignment, so the field keeps the value from Clear or
         ' from earlier.
         On Error Resume Next
-        reader.ReadStartElement()
         Me.Categoria = CType(reader.GetAttribute("cat"), MiTE.E_CATEGORIA_MITE)
         Me.CategoriaRichiesta = CType(reader.GetAttribute("r"), Boolean)
         Me.GUID = reader.GetAttribute("g")

@@ -143,7 +143,6 @@ Public Class MassimaleIntervento
 
     Public Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
         On Error Resume Next
-        reader.ReadStartElement()
         Me.TipoIntervento = CInt(reader.GetAttribute("tipo"))
         Me.Costo = Val(reader.GetAttribute("c"))
         ' ac, iva, rm and b are optional. A missing attribute keeps the current value.
@@ -183,6 +182,7 @@ Public Class MassimaleIntervento
         int.RimanenzaMiTE = Me.RimanenzaMiTE
         int.SpesaMassima = Me.SpesaMassima
         int.Presente = Me.Presente
+        int.PercentualeBonus = Me.PercentualeBonus
         Return int
     End Function
 
