@@ -115,7 +115,6 @@ Public Class MassimaleUI
 
     Public Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
         On Error Resume Next
-        reader.ReadStartElement()
         Me.GUID = reader.GetAttribute("g")
         Me.Nome = reader.GetAttribute("n")
         Me.IRPEF = CBool(reader.GetAttribute("isIrpef"))
@@ -129,6 +128,7 @@ Public Class MassimaleUI
         Me.Classificazione = CInt(Val(reader.GetAttribute("dest")))
         Me.NrUI = CInt(Val(reader.GetAttribute("nrUI")))
         Me.NrPertinenze = CInt(Val(reader.GetAttribute("nrPert")))
+        reader.ReadStartElement()
 
         ' Each consecutive "i" element replaces the entry for its own type. Types not in the file
         ' keep the zeroed entries made by New.
