@@ -257,11 +257,10 @@ Namespace Certificazione
 
                                             Case Else
                                                 If Generatore_ECOBONUS_PARTICOMUNI_SOTTO_25_UI(generatore, centrale, scenario.HaSostituzioneDi(Sostituzione.E_TIPO_SOSTITUZIONES.E_VALVOLE)) Then
-                                                    ' The per-unit cost is scaled by rapporto, but the
-                                                    ' fee part is costoCoeffiecienteGeneratori times the
-                                                    ' whole CostoOutput of this substitution, without
+                                                    ' The per-unit cost and the fee part, costoCoeffiecienteGeneratori times
+                                                    ' the whole CostoOutput of this substitution, are both scaled by
                                                     ' rapporto.
-                                                    ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput)
+                                                    ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput * rapporto)
                                                     Exit For
                                                 End If
 
@@ -274,7 +273,7 @@ Namespace Certificazione
                                         ' recorded for this water system, e.g. 60 m² of 300 m²
                                         ' gives 0.2.
                                         rapporto = uniImm.Superficie_2013 / ripartizioneSI(centrale.GUID_SI_W)
-                                        ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput)
+                                        ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput * rapporto)
                                     End If
                                 End If
 
@@ -284,7 +283,7 @@ Namespace Certificazione
                             ' Valves are split by area over the whole building, whichever plant
                             ' the unit uses.
                             rapporto = uniImm.Superficie_2013 / superficieEdificio
-                            ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput)
+                            ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput * rapporto)
 
                         Case Sostituzione.E_TIPO_SOSTITUZIONES.E_SOLARETERMICO_FOTOVOLTAICO
 

@@ -701,7 +701,7 @@ Partial Public Module helperValutazioneMassimali
                                                                         costoIntervento2 * fatt2,
                                                                         costoIntervento9 * fatt2,
                                                                         costoIntervento5 * fatt2,
-                                                                        compenso:=CompensoMiteGenerat * sost.CostoOutput)
+                                                                        compenso:=CompensoMiteGenerat * sost.CostoOutput * fatt2)
                                                 ' Exit For adds the replacement once per unit, even
                                                 ' with several qualifying generators.
                                                 Exit For
@@ -712,7 +712,7 @@ Partial Public Module helperValutazioneMassimali
                                                                     costoIntervento2 * fatt2,
                                                                     costoIntervento9 * fatt2,
                                                                     costoIntervento5 * fatt2,
-                                                                    compenso:=CompensoMiteGenerat * sost.CostoOutput)
+                                                                    compenso:=CompensoMiteGenerat * sost.CostoOutput * fatt2)
                                                     Exit For
 
                                                 End If

@@ -630,14 +630,14 @@ Namespace Certificazione
                                     ' of this unit.
                                     fattoreRipartizioneUI = dammiRipartizioneCentrale(cf, unitaimmobiliare, collezionezone, RipartizioneSI_NSI, False)
 
-                                    ' The fee cap in the last argument is this substitution's full
-                                    ' share, Massimale_KmqGeneratore times CostoOutput. It is not
-                                    ' scaled by the unit factor.
+                                    ' The fee cap in the last argument is the unit's part of this
+                                    ' substitution's share, Massimale_KmqGeneratore times CostoOutput
+                                    ' times the unit factor.
                                     vmsUI.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costomite * fattoreRipartizioneUI, _
                                                                      sost.CostoIntervento.IVA * fattoreRipartizioneUI, _
                                                                      sost.CostoIntervento.CostoNonMiTE * fattoreRipartizioneUI, _
                                                                      costomiteDich * fattoreRipartizioneUI, _
-                                                                     Massimale_KmqGeneratore * sost.CostoOutput)
+                                                                     Massimale_KmqGeneratore * sost.CostoOutput * fattoreRipartizioneUI)
                                 End If
 
                             End If
@@ -655,7 +655,7 @@ Namespace Certificazione
                                                              sost.CostoIntervento.IVA * fattoreRipartizioneParziale, _
                                                              sost.CostoIntervento.CostoNonMiTE * fattoreRipartizioneParziale, _
                                                              costomiteDich * fattoreRipartizioneParziale, _
-                                                             Massimale_KmqGeneratore * sost.CostoOutput)
+                                                             Massimale_KmqGeneratore * sost.CostoOutput * fattoreRipartizioneParziale)
 
                         Case Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
                             ' This is the same condition as in the first pass, so only pumps
@@ -667,7 +667,7 @@ Namespace Certificazione
                                                                  sost.CostoIntervento.IVA * fattoreRipartizioneParziale, _
                                                                  sost.CostoIntervento.CostoNonMiTE * fattoreRipartizioneParziale, _
                                                                  costomiteDich * fattoreRipartizioneParziale, _
-                                                                 Massimale_KmqGeneratore * sost.CostoOutput)
+                                                                 Massimale_KmqGeneratore * sost.CostoOutput * fattoreRipartizioneParziale)
 
                             End If
 
@@ -684,7 +684,7 @@ Namespace Certificazione
                                                                  sost.CostoIntervento.IVA * fattoreRipartizioneParziale, _
                                                                  sost.CostoIntervento.CostoNonMiTE * fattoreRipartizioneParziale, _
                                                                  costomiteDich * fattoreRipartizioneParziale, _
-                                                                 Massimale_KmqGeneratore * sost.CostoOutput)
+                                                                 Massimale_KmqGeneratore * sost.CostoOutput * fattoreRipartizioneParziale)
 
                             End If
 

@@ -60,25 +60,22 @@ Partial Public Module helperValutazioneMassimali
                         ' An id of 0 means there is no element to measure, so the substitution
                         ' adds no area.
                         If Not id_old = 0 Then
-                            ' Areas are summed only when substitutions are not applied. Otherwise
-                            ' both totals stay 0, and the per-m² fees for structures and windows
-                            ' stay 0.
-                            If Not sostituzioniApplicate Then
+                            ' Areas are summed whether or not substitutions are applied.
                                 Select Case .TipoStruttura
                                     Case Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA, Sostituzione.E_TIPO_STRUTTURAS.E_PORTA
                                         ' cerco superfice nel computo trovando il corrispettovo id
                                         superficieSerramenti += .Area
-                                    ' Thermal bridges and ground-facing structures are not in this
-                                    ' list, so their area is not part of the divisor. The unit
-                                    ' loop still gives them the per-m² structure fee.
+                                    ' Every structure type that the unit loop gives the per-m²
+                                    ' structure fee is part of the divisor.
                                     Case Sostituzione.E_TIPO_STRUTTURAS.E_COPERTURA,
                                          Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
                                          Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO,
                                          Sostituzione.E_TIPO_STRUTTURAS.E_PAVIMENTO,
-                                         Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_CASSONETTO,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_PONTE,
+                                         Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                                         superficieStrutture += .Area
                                 End Select
-                            End If
                         End If
 
                     Case Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE
@@ -145,8 +142,8 @@ Partial Public Module helperValutazioneMassimali
 
         If costoCentrale > 0 Then
             ' This rate is per euro of central plant cost. The unit loop multiplies it by the
-            ' substitution's CostoOutput without rapporto, so every served unit gets the fee for
-            ' that whole substitution.
+            ' substitution's CostoOutput and by rapporto, so every served unit gets its share of
+            ' the fee for that substitution.
             compensoTotaleCostoUnitCent = infoCompensi.ImpiantiMeccanici.Riscaldamento.Compenso / costoCentrale
         End If
 
@@ -327,7 +324,7 @@ Partial Public Module helperValutazioneMassimali
                                                                        costo * rapporto,
                                                                        iva * rapporto,
                                                                        costoAltri * rapporto,
-                                                                       0, compensoTotaleCostoUnitCent * sost.CostoOutput)
+                                                                       0, compensoTotaleCostoUnitCent * sost.CostoOutput * rapporto)
                                         Exit For
                                     End If
 
@@ -350,7 +347,7 @@ Partial Public Module helperValutazioneMassimali
                                                            costo * rapporto,
                                                            iva * rapporto,
                                                            costoAltri * rapporto,
-                                                           0, compensoTotaleCostoUnitCent * sost.CostoOutput)
+                                                           0, compensoTotaleCostoUnitCent * sost.CostoOutput * rapporto)
                         End If
 
                     ' Relamping is allocated by floor-area share with no fee.
