@@ -187,12 +187,12 @@ Namespace Global.TERMOLOG.Archivi.Certificazione
 
                                     If categoria.HaSpesaAggiuntiva Then
 
+                                        somma_area_chiusure_interventi = 0
                                         If centrale.Serve_H Then
 
-                                            ' This total is declared outside the loop, so it keeps
-                                            ' growing across generator works. If a first central
-                                            ' adds 100 and a second adds 80, the second work's
-                                            ' extra cap uses 180.
+                                            ' This total is declared outside the loop and is
+                                            ' cleared for each generator work, so each work's
+                                            ' extra cap uses only the area of its own central.
                                             somma_area_chiusure_interventi += zr(centrale.GUID_SI_H)
                                         End If
 
