@@ -34,6 +34,10 @@ Partial Public Class Condominio
         Me.Contabilizzazione.VettoriEnergetici.ConsumoW = 0.0
         Me.Contabilizzazione.VettoriEnergetici.ConsumoC = 0.0
         Me.Contabilizzazione.VettoriEnergetici.ConsumoV = 0.0
+        Me.Contabilizzazione.VettoriEnergetici.Qve_cli = 0.0
+        Me.Contabilizzazione.VettoriEnergetici.Qve_acs = 0.0
+        Me.Contabilizzazione.VettoriEnergetici.Qve_cle = 0.0
+        Me.Contabilizzazione.VettoriEnergetici.Qve_v = 0.0
 
         'TRATTAZIONE VETTORI ENERGETICI
         'Eseguo i calcoli per gli Se_cli, Se_acs, Se_cle, Se_ve 

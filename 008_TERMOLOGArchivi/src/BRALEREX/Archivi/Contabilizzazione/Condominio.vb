@@ -20,6 +20,10 @@ Partial Public Class Condominio
         Contabilizzazione.VettoriEnergetici.ConsumoW = 0
         Contabilizzazione.VettoriEnergetici.ConsumoC = 0
         Contabilizzazione.VettoriEnergetici.ConsumoV = 0
+        Contabilizzazione.VettoriEnergetici.Qve_cli = 0
+        Contabilizzazione.VettoriEnergetici.Qve_acs = 0
+        Contabilizzazione.VettoriEnergetici.Qve_cle = 0
+        Contabilizzazione.VettoriEnergetici.Qve_v = 0
         For Each it As VettoreEnergetico In Contabilizzazione.VettoriEnergetici
             ' A PCI of 0 is forced to 1 so that consumption stays finite. Double division by zero
             ' raises no error that On Error Resume Next would catch.
@@ -233,8 +237,10 @@ Partial Public Class Condominio
                 edificio.Qcletot += edificio.Qcleretels
                 edificio.Qacstot += edificio.Qacsretels
 
-                ' perc here has no zero guard, unlike hot water and cooling below.
-                Dim perc As Double = edificio.Qclisysout / Qclitot_sys
+                ' With no useful heating output in the complex, each building takes the full
+                ' share, as for hot water and cooling below.
+                Dim perc As Double = 1
+                If Not Qclitot_sys = 0 Then perc = edificio.Qclisysout / Qclitot_sys
                 ' The source energy less all measured losses is split by useful-output share, and
                 ' then the building's own Qclidels is added back. For example, Sh 10000, total
                 ' Qclidels 1000, perc 0.3 and this building's Qclidels 200 give 9000 * 0.3 + 200 =
@@ -244,7 +250,7 @@ Partial Public Class Condominio
                 edificio.qclisls = Contabilizzazione.Contabilizzazione.qclisls * perc
                 edificio.qclidpls = Contabilizzazione.Contabilizzazione.qclidpls * perc
                 edificio.Qclidisls = edificio.Qclidils + edificio.Qclidels + edificio.qclidcls + edificio.qclisls + edificio.qclidpls
-                If edificio.ContatoreW.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
+                If edificio.ContatoreH.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
                     ' With a departure meter, losses are taken by difference between energy in and
                     ' the building total built so far.
                     edificio.Qclidisls = edificio.QclidisIn - edificio.Qclitot
@@ -281,7 +287,7 @@ Partial Public Class Condominio
                 edificio.qclesls = Contabilizzazione.Contabilizzazione.qclesls * perc
                 edificio.qcledpls = Contabilizzazione.Contabilizzazione.qcledpls * perc
                 edificio.Qcledisls = edificio.Qcledils + edificio.Qcledels + edificio.qcledcls + edificio.qclesls + edificio.qcledpls
-                If edificio.ContatoreW.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
+                If edificio.ContatoreC.PosizioneContatore = LetturaContatoreCalore.E_POSIZIONE_CONTATORE.Partenza Then
                     edificio.Qcledisls = edificio.QcledisIn - edificio.Qcletot
                 Else
                     edificio.Qcledisls = edificio.Qcledils + edificio.Qcledels + edificio.qcledcls + edificio.qclesls + edificio.qcledpls
