@@ -184,7 +184,7 @@ Public Class TerminaleEmissione
             ' example, 1000 W at deltaT 10 gives 1000 / 10 / 1.163 ≈ 86. If deltaT ≤ 0 the flow
             ' stays 0, and every loss is then 0.
             If deltaT > 0 Then GSx = WSx / deltaT / 1.163
-            ' Empty or unknown diameters convert to 0, and the loss formulas divide by this value.
+            ' Empty or unknown diameters convert to 0, and the loss formulas then give no pipe loss.
             Dim Dint As Double = ConvertiDiametro(DiametroSx)
 
             DeltaHcircSx = PerditaLineare(GSx, Dint, Temperatura) * LunghezzaTuboSx / 1000 + PerditaConcentrata(GSx, CsiSx, Temperatura, Dint) + PerditaConcentrata(GSx, KvSx)
@@ -230,6 +230,8 @@ Public Class TerminaleEmissione
     Shared Function PerditaLineare(_portata As Double, _diametro As Double, _temperatura As Double) As Double
         On Error Resume Next
         Dim final As Double
+        ' An empty or unknown diameter (0) means no pipe loss, rather than a division by zero.
+        If _diametro <= 0 Then Return 0
         ' The diameter arrives in mm, is used in m here, and is turned back into mm in the
         ' formulas below.
         _diametro = _diametro / 1000
@@ -267,6 +269,7 @@ Public Class TerminaleEmissione
 
     Shared Function PerditaConcentrata(_portata As Double, _csi As Double, _temperatura As Double, _diametro As Double) As Double
 
+        If _diametro <= 0 Then Return 0
         _diametro = _diametro / 1000
         Dim Velocita As Double = _portata / (Math.PI * (_diametro / 2) ^ 2) / 3600000
         ' This is a dynamic loss, csi · ρ · v² / 2g. Unlike the other functions it has no error
