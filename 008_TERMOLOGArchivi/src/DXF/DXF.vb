@@ -68,7 +68,7 @@ Namespace DXF
                     nt.p = New Drawing.PointF(t.InsertionPoint.X * Scala, t.InsertionPoint.Y * Scala)
                     nt.Colore = t.Color.ToSystemDrawingColor
                     nt.Layer = t.Layer.Name
-                    nt.Rotazione = t.Style.ObliqueAngle
+                    nt.Rotazione = t.Rotation
                     ' Vertically, Near is the top and Far the bottom. An attachment point not
                     ' listed keeps the default alignment of TestoDXF.
                     Select Case t.AttachmentPoint

@@ -124,6 +124,7 @@ On Error Resume Next
             .Spessore = 1
             .p1 = New PointF(p1.X * p_scala, p1.Y * p_scala)
             .p2 = New PointF(p2.X * p_scala, p2.Y * p_scala)
+            .Colore = color
             .TipoLinea = DashStyle.Solid
             .Layer = entity.Layer.Name
         End With
@@ -250,25 +251,25 @@ On Error Resume Next
         sgr.Colore = Entity.Color.ToSystemDrawingColor()
         sgr.Layer = Entity.Layer.Name
 
-        sgr.Rotazione = Entity.Style.ObliqueAngle
+        sgr.Rotazione = Entity.Rotation
 
         Select Case Entity.AttachmentPoint
-            Case TextHorizontalAlignment.Center
+            Case AttachmentPoint.TopCenter, AttachmentPoint.MiddleCenter, AttachmentPoint.BottomCenter
                 sgr.AllineaH = StringAlignment.Center
-            Case TextHorizontalAlignment.Left
+            Case AttachmentPoint.TopLeft, AttachmentPoint.MiddleLeft, AttachmentPoint.BottomLeft
                 sgr.AllineaH = StringAlignment.Near
-            Case TextHorizontalAlignment.Right
+            Case AttachmentPoint.TopRight, AttachmentPoint.MiddleRight, AttachmentPoint.BottomRight
                 sgr.AllineaH = StringAlignment.Far
             Case Else
                 sgr.AllineaH = StringAlignment.Near
         End Select
 
         Select Case Entity.AttachmentPoint
-            Case TextVerticalAlignment.Middle
+            Case AttachmentPoint.MiddleLeft, AttachmentPoint.MiddleCenter, AttachmentPoint.MiddleRight
                 sgr.AllineaV = StringAlignment.Center
-            Case TextVerticalAlignment.Baseline
+            Case AttachmentPoint.BottomLeft, AttachmentPoint.BottomCenter, AttachmentPoint.BottomRight
                 sgr.AllineaV = StringAlignment.Far
-            Case TextVerticalAlignment.Bottom
+            Case AttachmentPoint.TopLeft, AttachmentPoint.TopCenter, AttachmentPoint.TopRight
                 sgr.AllineaV = StringAlignment.Near
             Case Else
                 sgr.AllineaV = StringAlignment.Near
