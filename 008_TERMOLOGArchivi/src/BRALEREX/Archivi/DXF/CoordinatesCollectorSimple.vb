@@ -87,6 +87,7 @@ Public Class CoordinatesCollectorSimple
         If p_MaxX < P1.X Or Not p_fatto Then p_MaxX = P1.X
         If p_MinY > P1.Y Or Not p_fatto Then p_MinY = P1.Y
         If p_MaxY < P1.Y Or Not p_fatto Then p_MaxY = P1.Y
+        p_fatto = True
 
         If p_MinX > p2.X Or Not p_fatto Then p_MinX = p2.X
         If p_MaxX < p2.X Or Not p_fatto Then p_MaxX = p2.X
