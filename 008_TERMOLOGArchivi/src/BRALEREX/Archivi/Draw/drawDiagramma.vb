@@ -43,10 +43,10 @@ Public Class drawDiagramma
 
 
 
-        ' A zero-height bounds makes ky infinite, so fixed bounds of height 60 are used instead.
+        ' A zero-height bounds makes ky infinite, so a fixed Y range of height 60 is used instead.
         If Single.IsInfinity(ky) Then
             ky = c.Height / 60
-            originals = New RectangleF(2, 0, 1.4983106, 60)
+            originals = New RectangleF(originals.Left, 0, originals.Width, 60)
         End If
         ' With a zero-width bounds every X collapses onto the left edge.
         If Single.IsInfinity(kx) Then
@@ -55,6 +55,7 @@ Public Class drawDiagramma
         Dim frm As System.Drawing.StringFormat
 
         For Each dis As DispersioneXY In Dispersioni
+            p.Dispose()
             p = New Pen(dis.Grafica.Colore, Grafica.Spessore)
             p.DashStyle = dis.Grafica.Stile
             ' The brush spans the whole plot, so a fill's shade depends on its height in the plot,
@@ -121,11 +122,13 @@ Public Class drawDiagramma
                     End If
                 Next
             End If
+            br.Dispose()
 
         Next
         '*****************CENTRO QUADRATURA************
 
         'CENTRO lINEA dei Dati
+        p.Dispose()
         p = New Pen(AsseX.Grafica.Colore, Grafica.Spessore)
         p.DashStyle = AsseX.Grafica.Stile
 
@@ -135,7 +138,7 @@ Public Class drawDiagramma
             frm1.Alignment = StringAlignment.Center
             For Each div As Asse.Valore In AsseX.DivisioniV
                 gr.DrawLine(p, orgx + (div.Val1 - originals.Left) * kx, c.Top, orgx + (div.Val1 - originals.Left) * kx, c.Bottom)
-                gr.DrawString(div.ToString, AsseX.Grafica.Fonto, New SolidBrush(AsseX.Grafica.ColoreFont), orgx + (div.Val1 - originals.Left) * kx, c.Bottom + distSovraElementi, frm1)
+                ScriviTesto(gr, div.ToString, AsseX.Grafica.Fonto, AsseX.Grafica.ColoreFont, orgx + (div.Val1 - originals.Left) * kx, c.Bottom + distSovraElementi, frm1)
             Next
         Else
             ' A count above 1 is required because the step divides by Divisioni - 1. With width 50
@@ -146,15 +149,16 @@ Public Class drawDiagramma
                 frm1.Alignment = StringAlignment.Center
                 For i = 1 To AsseX.Divisioni
                     gr.DrawLine(p, orgx + (divisione - originals.Left) * kx, c.Top, orgx + (divisione - originals.Left) * kx, c.Bottom)
-                    gr.DrawString(divisione.ToString(AsseX.Grafica.FormatoNumeri), AsseX.Grafica.Fonto, New SolidBrush(AsseX.Grafica.ColoreFont), orgx + (divisione - originals.Left) * kx, c.Bottom + distSovraElementi, frm1)
+                    ScriviTesto(gr, divisione.ToString(AsseX.Grafica.FormatoNumeri), AsseX.Grafica.Fonto, AsseX.Grafica.ColoreFont, orgx + (divisione - originals.Left) * kx, c.Bottom + distSovraElementi, frm1)
                     divisione += originals.Width / (AsseX.Divisioni - 1)
                 Next
             End If
         End If
         frm = New System.Drawing.StringFormat
         frm.Alignment = StringAlignment.Far
-        gr.DrawString(AsseX.Nome.Replace(vbNewLine, " "), AsseX.Grafica.Fonto, New SolidBrush(AsseY.Grafica.ColoreFont), c.Left + c.Width, c.Bottom + 10 + distSovraElementi + 5, frm)
+        ScriviTesto(gr, AsseX.Nome.Replace(vbNewLine, " "), AsseX.Grafica.Fonto, AsseX.Grafica.ColoreFont, c.Left + c.Width, c.Bottom + 10 + distSovraElementi + 5, frm)
 
+        p.Dispose()
         p = New Pen(AsseY.Grafica.Colore, Grafica.Spessore)
         p.DashStyle = AsseY.Grafica.Stile
 
@@ -164,7 +168,7 @@ Public Class drawDiagramma
             frm1.LineAlignment = StringAlignment.Center
             For Each div As Asse.Valore In AsseY.DivisioniV
                 gr.DrawLine(p, c.Left, orgy - (div.Val1 - originals.Top) * ky, c.Right, orgy - (div.Val1 - originals.Top) * ky)
-                gr.DrawString(div.ToString, AsseY.Grafica.Fonto, New SolidBrush(AsseY.Grafica.ColoreFont), c.Left - distSovraElementi, orgy - (div.Val1 - originals.Top) * ky, frm1)
+                ScriviTesto(gr, div.ToString, AsseY.Grafica.Fonto, AsseY.Grafica.ColoreFont, c.Left - distSovraElementi, orgy - (div.Val1 - originals.Top) * ky, frm1)
             Next
         Else
             If AsseY.Divisioni > 1 Then
@@ -174,7 +178,7 @@ Public Class drawDiagramma
                 frm1.LineAlignment = StringAlignment.Center
                 For i = 1 To AsseY.Divisioni
                     gr.DrawLine(p, c.Left, orgy - (divisione - originals.Top) * ky, c.Right, orgy - (divisione - originals.Top) * ky)
-                    gr.DrawString(divisione.ToString(AsseY.Grafica.FormatoNumeri), AsseY.Grafica.Fonto, New SolidBrush(AsseY.Grafica.ColoreFont), c.Left - distSovraElementi, orgy - (divisione - originals.Top) * ky, frm1)
+                    ScriviTesto(gr, divisione.ToString(AsseY.Grafica.FormatoNumeri), AsseY.Grafica.Fonto, AsseY.Grafica.ColoreFont, c.Left - distSovraElementi, orgy - (divisione - originals.Top) * ky, frm1)
                     divisione += originals.Height / (AsseY.Divisioni - 1)
                 Next
             End If
@@ -187,7 +191,7 @@ Public Class drawDiagramma
         ' title at the top corner, and the negative offset moves it 34 pixels left of the plot.
         gr.TranslateTransform(c.Left, c.Top)
         gr.RotateTransform(-90)
-        gr.DrawString(AsseY.Nome.Replace(vbNewLine, " "), AsseY.Grafica.Fonto, New SolidBrush(AsseY.Grafica.ColoreFont), 0, -(25 + distSovraElementi + 5), frm)
+        ScriviTesto(gr, AsseY.Nome.Replace(vbNewLine, " "), AsseY.Grafica.Fonto, AsseY.Grafica.ColoreFont, 0, -(25 + distSovraElementi + 5), frm)
         ' This clears any transform the caller had set on gr.
         gr.ResetTransform()
 
@@ -199,22 +203,26 @@ Public Class drawDiagramma
         For Each dis As DispersioneXY In Dispersioni
             'TRATTO  DI LINEA Bassa
 
+            p.Dispose()
             p = New Pen(dis.Grafica.Colore, dis.Grafica.Spessore)
             p.DashStyle = dis.Grafica.Stile
 
             For ci = 1 To dis.Punti.Count - 1
                 gr.DrawLine(p, orgx + (dis.Punti(ci).X - originals.Left) * kx, orgy - (dis.Punti(ci).Y - originals.Top) * ky, orgx + (dis.Punti(ci - 1).X - originals.Left) * kx, orgy - (dis.Punti(ci - 1).Y - originals.Top) * ky)
             Next
+            p.Dispose()
             p = New Pen(dis.Grafica2.Colore, dis.Grafica2.Spessore)
             p.DashStyle = dis.Grafica2.Stile
             For ci = 1 To dis.Punti2.Count - 1
                 gr.DrawLine(p, orgx + (dis.Punti2(ci).X - originals.Left) * kx, orgy - (dis.Punti2(ci).Y - originals.Top) * ky, orgx + (dis.Punti2(ci - 1).X - originals.Left) * kx, orgy - (dis.Punti2(ci - 1).Y - originals.Top) * ky)
             Next
+            p.Dispose()
             p = New Pen(dis.Grafica3.Colore, dis.Grafica3.Spessore)
             p.DashStyle = dis.Grafica3.Stile
             For ci = 1 To dis.Punti3.Count - 1
                 gr.DrawLine(p, orgx + (dis.Punti3(ci).X - originals.Left) * kx, orgy - (dis.Punti3(ci).Y - originals.Top) * ky, orgx + (dis.Punti3(ci - 1).X - originals.Left) * kx, orgy - (dis.Punti3(ci - 1).Y - originals.Top) * ky)
             Next
+            p.Dispose()
             p = New Pen(dis.Grafica4.Colore, dis.Grafica4.Spessore)
             p.DashStyle = dis.Grafica4.Stile
             For ci = 1 To dis.Punti4.Count - 1
@@ -222,7 +230,14 @@ Public Class drawDiagramma
                             orgx + (dis.Punti4(ci - 1).X - originals.Left) * kx, orgy - (dis.Punti4(ci - 1).Y - originals.Top) * ky)
             Next
         Next
+        p.Dispose()
 
+    End Sub
+
+    Private Shared Sub ScriviTesto(ByVal gr As Graphics, ByVal s As String, ByVal f As Font, ByVal col As Color, ByVal x As Single, ByVal y As Single, ByVal frm As StringFormat)
+        Using b As New SolidBrush(col)
+            gr.DrawString(s, f, b, x, y, frm)
+        End Using
     End Sub
 
 #End Region
