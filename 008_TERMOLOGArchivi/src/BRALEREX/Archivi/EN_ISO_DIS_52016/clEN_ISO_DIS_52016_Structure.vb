@@ -513,7 +513,7 @@ Public Class clEN_ISO_DIS_52016_Structure
         Else
             Me.Rc_eli = Rc_eli
         End If
-        If Rc_eli < 0 Then Me.Rc_eli = 1 / Ueli_inp
+        If Me.Rc_eli < 0 Then Me.Rc_eli = 1 / Ueli_inp
         ' For GR the conductances run in the reverse order of Calcola: 4/Rc and 2/Rc first, then
         ' the ground half-layers. The series total is still Rc_eli + Rn.
         If Me.Subtype = E_SUBTYPE.GR Then
@@ -827,6 +827,7 @@ Public Class clEN_ISO_DIS_52016_Structure
             If reader.MoveToAttribute("h5") Then hpli_1_eli_non_osc = Val(reader.GetAttribute("h5"))
             If reader.MoveToAttribute("h6") Then hpli_1_eli_osc = Val(reader.GetAttribute("h6"))
             If reader.MoveToAttribute("ts1") Then tsol_eli_nonschermato = Val(reader.GetAttribute("ts1"))
+            If reader.MoveToAttribute("ts2") Then tsol_eli_schermato = Val(reader.GetAttribute("ts2"))
 
             k = reader.GetAttribute("ute")
             If k <> "" Then
@@ -1033,6 +1034,7 @@ Public Class clEN_ISO_DIS_52016_Structure
         writer.WriteAttributeString("h5", Str(hpli_1_eli_non_osc).Trim)
         writer.WriteAttributeString("h6", Str(hpli_1_eli_osc).Trim)
         writer.WriteAttributeString("ts1", Str(tsol_eli_nonschermato).Trim)
+        writer.WriteAttributeString("ts2", Str(tsol_eli_schermato).Trim)
 
         writer.WriteAttributeString("ute", SchemaUtente)
 
