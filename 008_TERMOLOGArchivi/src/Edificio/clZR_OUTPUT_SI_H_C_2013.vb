@@ -42,12 +42,15 @@ Namespace Edificio
                 reader.ReadStartElement("clZR_OUTPUT_SI_H")
 
                 For index As Integer = 0 To 11
+                    ' Zero values are not written, so the month comes from the element name's
+                    ' suffix, not from the loop index.
+                    Dim m As Integer
                     ' Val always parses "." as the decimal separator whatever the culture,
                     ' matching Str in WriteXml. Keep the two paired, or files written on one
                     ' machine may misread on another.
-                    If reader.Name.StartsWith("QprimoH_AriaPrimaria") Then Qprimo_MistoAriaAcqua(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Fi_av_i_tot") Then Fi_av_i_tot(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("QprimoH_Tot") Then Qprimo_Tot(index) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("QprimoH_AriaPrimaria") Then m = CInt(reader.Name.Substring(20)) : Qprimo_MistoAriaAcqua(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Fi_av_i_tot") Then m = CInt(reader.Name.Substring(11)) : Fi_av_i_tot(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("QprimoH_Tot") Then m = CInt(reader.Name.Substring(11)) : Qprimo_Tot(m) = CSng(Val(reader.ReadElementString(reader.Name)))
                 Next
 
                 If reader.Name = "Fi_n_i_tot" Then Me.Fi_n_i_tot = Val(reader.ReadElementString("Fi_n_i_tot"))
@@ -210,15 +213,16 @@ Namespace Edificio
                 If reader.Name = "Fi_n_i_j" Then Fi_n_i_j = Val(reader.ReadElementString("Fi_n_i_j"))
 
                 For index As Integer = 0 To 11
-                    If reader.Name.StartsWith("f_i_j") Then f_i_j(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Delta_QprimoH") Then Delta_Qprimo(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("QprimoH") Then Qprimo(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Fi_tot") Then Fi_tot(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Delta_Fi_i_j") Then Delta_Fi_i_j(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Fi_i_j_av") Then Fi_i_j_av(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Fc_ue") Then Fc_ue(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Fi_av_i_tot") Then Fi_av_i_tot(index) = CSng(Val(reader.ReadElementString(reader.Name)))
-                    If reader.Name.StartsWith("Qhr") Then Qhr(index) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    Dim m As Integer
+                    If reader.Name.StartsWith("f_i_j") Then m = CInt(reader.Name.Substring(5)) : f_i_j(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Delta_QprimoH") Then m = CInt(reader.Name.Substring(13)) : Delta_Qprimo(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("QprimoH") Then m = CInt(reader.Name.Substring(7)) : Qprimo(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Fi_tot") Then m = CInt(reader.Name.Substring(6)) : Fi_tot(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Delta_Fi_i_j") Then m = CInt(reader.Name.Substring(12)) : Delta_Fi_i_j(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Fi_i_j_av") Then m = CInt(reader.Name.Substring(9)) : Fi_i_j_av(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Fc_ue") Then m = CInt(reader.Name.Substring(5)) : Fc_ue(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Fi_av_i_tot") Then m = CInt(reader.Name.Substring(11)) : Fi_av_i_tot(m) = CSng(Val(reader.ReadElementString(reader.Name)))
+                    If reader.Name.StartsWith("Qhr") Then m = CInt(reader.Name.Substring(3)) : Qhr(m) = CSng(Val(reader.ReadElementString(reader.Name)))
                 Next
 
                 If reader.Name = "PortataEffettiva" Then PortataEffettiva_H = Val(reader.ReadElementString("PortataEffettiva"))

@@ -239,11 +239,12 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                 reader.ReadStartElement("clZR_OUTPUT_Durate")
 
                 For i As Int32 = 0 To 11
-                    ' The element name is taken from the reader itself, so the value goes to index
-                    ' i whatever suffix the name carries.
-                    If reader.Name.StartsWith("Durata_RISCALDAMENTO") Then Me.Durata_RISCALDAMENTO(i) = Val(reader.ReadElementString(reader.Name))
-                    If reader.Name.StartsWith("Durata_RAFFRESCAMENTO") Then Me.Durata_RAFFRESCAMENTO(i) = Val(reader.ReadElementString(reader.Name))
-                    If reader.Name.StartsWith("Durata_VENTILAZIONE") Then Me.Durata_VENTILAZIONE(i) = Val(reader.ReadElementString(reader.Name))
+                    ' The element name is taken from the reader itself, and the value goes to the
+                    ' month index given by the suffix the name carries.
+                    Dim m As Int32
+                    If reader.Name.StartsWith("Durata_RISCALDAMENTO") Then m = CInt(reader.Name.Substring("Durata_RISCALDAMENTO".Length)) : Me.Durata_RISCALDAMENTO(m) = Val(reader.ReadElementString(reader.Name))
+                    If reader.Name.StartsWith("Durata_RAFFRESCAMENTO") Then m = CInt(reader.Name.Substring("Durata_RAFFRESCAMENTO".Length)) : Me.Durata_RAFFRESCAMENTO(m) = Val(reader.ReadElementString(reader.Name))
+                    If reader.Name.StartsWith("Durata_VENTILAZIONE") Then m = CInt(reader.Name.Substring("Durata_VENTILAZIONE".Length)) : Me.Durata_VENTILAZIONE(m) = Val(reader.ReadElementString(reader.Name))
                 Next
 
                 If reader.Name = "clZR_OUTPUT_Durate" Then reader.ReadEndElement()
