@@ -300,6 +300,8 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                 areaPareteNetta = larghPareteNetta * (altezzaPareteNetta - parete.HSotto)
                 If Math.Abs(parete.HSotto - parete.HSotto2) > 0.01 Then areaPareteNetta -= Math.Abs(parete.HSotto - parete.HSotto2) * larghPareteNetta / 2
                 parete.Hnetta = altezzaPareteNetta - (parete.HSotto + parete.HSotto2) / 2
+                areaLordoParete = areaPareteLorda
+                areaNettaParete = areaPareteNetta
             Else ' area parete IFC
                 ' For walls with an IFC polygon, the area comes from the polygon and the net area
                 ' equals the gross area.
@@ -309,6 +311,7 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             ' Windows are subtracted from both the gross and the net area.
             areaLordoParete -= areaFinestre
             areaNettaParete -= areaFinestre
+            Return New Double() {areaLordoParete, areaNettaParete}
 
         End Function
 
