@@ -543,14 +543,15 @@ Namespace Global.TERMOLOG.Archivi.Edificio
         stru = Livelli(0).Strutture(i)
         If stru.IntersecaPoligono(seez, dist, 0, Nothing, 0) Then
           ' char1 is the height the ray reaches at the crossing distance and char2 is the
-          ' obstruction's height above zbari. With tan(alfa) 0.577 and dist 10, char1 is 5.77. An
+          ' obstruction's height above zbari. alfa is the solar altitude that the callers pass
+          ' (climate.Alfa). With tan(alfa) 0.577 and dist 10, char1 is 5.77. An
           ' Altezza of 12 with zbari 3 gives char2 9, so that obstruction counts.
           char1 = Math.Tan(alfa) * dist
           char2 = stru.Altezza - zbari
           If char1 < char2 Then
-            ' The comparison uses the height above zbari, but H stores the absolute stru.Altezza
+            ' H keeps the tallest absolute stru.Altezza found so far
             ' and L its distance.
-            If H < char2 Then
+            If H < stru.Altezza Then
               H = stru.Altezza
               L = dist
             End If
