@@ -460,7 +460,7 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             On Error Resume Next
 
             Dim tempstring As String = My.Computer.FileSystem.SpecialDirectories.Temp
-            Dim dummyTempFilename As String = System.IO.Path.Combine(tempstring, "clonalivello.xml")
+            Dim dummyTempFilename As String = System.IO.Path.Combine(tempstring, "clonalivello_" & System.Guid.NewGuid.ToString & ".xml")
 
             If System.IO.File.Exists(dummyTempFilename) Then System.IO.File.Delete(dummyTempFilename)
 
