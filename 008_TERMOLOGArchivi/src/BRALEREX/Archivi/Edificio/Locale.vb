@@ -76,12 +76,17 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                 ' change together.
                 reader.ReadStartElement("Locale")
 
+                ' WriteXml writes its own "Locale" element inside the one the serializer writes.
+                Dim annidato As Boolean = (reader.MoveToContent() = System.Xml.XmlNodeType.Element AndAlso reader.Name = "Locale")
+                If annidato Then reader.ReadStartElement("Locale")
+
                 GUID = reader.ReadElementString("pGUID")
                 Nome = reader.ReadElementString("pNome")
                 Note = reader.ReadElementString("pNote")
                 Colore = ControlliStringhe.ConvertiColore(reader.ReadElementString("Colore"))
 
                 reader.ReadEndElement()
+                If annidato Then reader.ReadEndElement()
 
             End If
 
