@@ -281,7 +281,7 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             If nuova Then
                 strquery.Append("INSERT INTO [Aggetti] (descrizione,tipo,datigeo,indexConsideraOstacolo,consideraOstacolo,")
                 Select Case tipoAggetto
-                    Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA : strquery.Append("x_1,x_2,x_3) VALUES (")
+                    Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, e_TIPOAGGETTO.ALBERO : strquery.Append("x_1,x_2,x_3) VALUES (")
                     Case e_TIPOAGGETTO.AGGETTO_ORIZZONTALE : strquery.Append("a_2,b_2,h_2) VALUES (")
                     Case e_TIPOAGGETTO.AGGETTO_VERTICALE_SINISTRO, e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO : strquery.Append("b_3,c_3,d_3) VALUES (")
                 End Select
@@ -298,7 +298,7 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                 strquery.Append(consideraOstacolo)
                 strquery.Append(",")
                 Select Case tipoAggetto
-                    Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
+                    Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, e_TIPOAGGETTO.ALBERO
                         ' Str always writes a period as the decimal point, so the SQL literal is
                         ' the same in every culture. It puts a leading space before non-negative
                         ' numbers, which Trim removes.
@@ -336,7 +336,7 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                 ' Columns that belong to the other types are set to 0. A row whose type has
                 ' changed then does not keep the old measurements.
                 Select Case tipoAggetto
-                    Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
+                    Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, e_TIPOAGGETTO.ALBERO
                         strquery.Append("x_1=" & Str(OstruzioneEsterna_Angolo).Trim)
                         strquery.Append(",")
                         strquery.Append("x_2=" & Str(OstruzioneEsterna_d).Trim)
@@ -540,11 +540,12 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                 End Select
 
                 Dim strquery As String = SalvaDati(nuova)
+                Err().Clear()
 
                 Using command As SqlCeCommand = connection.CreateCommand()
                     command.CommandText = strquery
                     command.ExecuteNonQuery()
-                    If nuova Then
+                    If nuova AndAlso Err().Number = 0 Then
                         ' The new key is read on the same connection right after the INSERT and
                         ' stored in Id. A later WriteOnDB call then updates this row instead of
                         ' inserting another.
@@ -553,10 +554,12 @@ Namespace Global.TERMOLOG.Archivi.Edificio
                     End If
                 End Using
 
+                Dim salvato As Boolean = (Err().Number = 0)
+
                 If verificoConCuiLavorare Then
                     connection.Close()
                 End If
-                Return True
+                Return salvato
 
             End If
 
@@ -584,10 +587,10 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             If rs("consideraOstacolo") IsNot DBNull.Value Then
                 consideraOstacolo = rs("consideraOstacolo")
             End If
-            ' A type with no case here, such as ALBERO, leaves all measurement fields as they
+            ' A type with no case here leaves all measurement fields as they
             ' were.
             Select Case tipoAggetto
-                Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
+                Case e_TIPOAGGETTO.OSTRUZIONE_ESTERNA, e_TIPOAGGETTO.ALBERO
                     If rs("x_1") IsNot DBNull.Value Then
                         OstruzioneEsterna_Angolo = rs("x_1")
                     End If
@@ -662,11 +665,11 @@ Namespace Global.TERMOLOG.Archivi.Edificio
             ' a_2, b_2, h_2, b_3, c_3, d_3, DatiGeo, x_2, x_3, Note, Immagine. Adding or moving an
             ' element in one method means changing the other too.
             If reader.Name = "Aggetto" Then
-                reader.ReadStartElement("Aggetto")
-
                 Id = reader.GetAttribute("Id")
                 descrizione = reader.GetAttribute("descrizione")
                 tipoAggetto = reader.GetAttribute("tipo")
+
+                reader.ReadStartElement("Aggetto")
                 ' Val always reads a period as the decimal point, which matches what Str writes,
                 ' so values round-trip whatever the current culture. For example Str(1.5) gives "
                 ' 1.5", trimmed to "1.5", and Val reads that back as 1.5.
