@@ -57,7 +57,7 @@ Public Class clOUTPUT_INV
             reader.ReadStartElement("dct_Sole_per_beta_gamma")
             Do While reader.Name = "Key"
                 Dim key As String = ""
-                If reader.Name = "Key" Then key = Val(reader.ReadElementString("Key"))
+                If reader.Name = "Key" Then key = reader.ReadElementString("Key")
                 Dim Val_clSole As New Archivi.Solare.clSole(0)
                 ' If there is no Sole element, the key is paired with the clSole(0) built above.
                 If reader.Name = "Sole" Then Val_clSole.ReadXml(reader)
