@@ -122,6 +122,7 @@ Public Class RedNodeRenderer
 
                 Case 5
 
+                    b.Dispose()
                     b = New SolidBrush(Color.FromArgb(&HF5, &HF5, &HF5))
                     e.Graphics.FillPath(b, path)
                     e.Graphics.DrawRectangle(p, .Left, .Top, .Width, .Height)
