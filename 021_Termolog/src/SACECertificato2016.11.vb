@@ -629,6 +629,7 @@ Partial Public Class SACECertificato2016
                         ' This uses the same share formula as the other branches: 200 × (30 / 60)
                         ' = 100.
                         percuo = Qel_CopertoDaPhv_HW * (energiaScambioPrimaFonte / fer)
+                        If Double.IsNaN(percuo) Then percuo = 0
 
                     End If
                     VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, 0, False, cen, percuo, forzaHW)
@@ -853,6 +854,7 @@ Partial Public Class SACECertificato2016
                     Dim totrectutilizzataPerDistribuzioneSolarePerOutput As Double = 0
                     If Qel_CopertoDaPhv_C > 0 Then
                         totrectutilizzataPerDistribuzioneSolarePerOutput = Qel_CopertoDaPhv_C * (energiaScambioPrimaFonte / fer)
+                        If Double.IsNaN(totrectutilizzataPerDistribuzioneSolarePerOutput) Then totrectutilizzataPerDistribuzioneSolarePerOutput = 0
 
                     End If
                     VettoreEnergetico(energiaUtileicevutoEdificio, energiaEffettivamenteHaricevutoEdificio, cen.generatori_XML(ngen), .FontiEnergeticheUtilizzate(0), IDsistimp, 0, False, cen, totrectutilizzataPerDistribuzioneSolarePerOutput, forzaHW)
