@@ -435,8 +435,8 @@ Partial Public Class EstesoV5
                         daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).emissione += GetCampoRound(ramifcc.outEMI.Qaux_e(j) / 3.6, 2)
                     Next
                     For Each xuTA As cl_UTA In DettagliImpianto.UTA
-                        If listaSI_C.Contains(xuTA.GUID_SI_H) Then
-                            daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).uta += (xuTA.OUT_H.Qve_el_Mandata(j) + xuTA.OUT_H.Qve_el_Ripresa(j)) / 3.6
+                        If listaSI_C.Contains(xuTA.GUID_SI_C) Then
+                            daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).uta += (xuTA.OUT_C.Qve_el_Mandata(j) + xuTA.OUT_C.Qve_el_Ripresa(j)) / 3.6
                         End If
                     Next
                     daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali.generazione += daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).generazione

@@ -196,11 +196,11 @@ Partial Public Class SACECertificato2016
                         capiente += gen.outH.Qgn_out_Stagionale
 
                         For w = 0 To 11
-                            daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w) = New Cert2016DatiCalcoloImpiantoAusiliariElettriciMese
+                            If IsNothing(daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w)) Then daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w) = New Cert2016DatiCalcoloImpiantoAusiliariElettriciMese
                             ' Values are divided by 3.6 and rounded to 2 decimals through Format,
                             ' e.g. 36.01 gives 10.00.
                             daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w).generazione += (Format(DettagliImpianto.CentraliTermiche.Find(risultati.CentraliTermiche_H(s).GUID).generatori_CALCOLO(y).outH.Qaux_gn(w) / 3.6, "#,##0.00"))
-                            daticalcolo.impianti(i).servizio.riscaldamento.fabbisogno.valoriMensili(w) = CDec(Format(risultati.CentraliTermiche_H(s).generatori_CALCOLO(y).outH.Qgn_out(w) / 3.6, "#,##0.0000"))
+                            daticalcolo.impianti(i).servizio.riscaldamento.fabbisogno.valoriMensili(w) += CDec(Format(risultati.CentraliTermiche_H(s).generatori_CALCOLO(y).outH.Qgn_out(w) / 3.6, "#,##0.0000"))
 
                         Next
 
@@ -219,6 +219,10 @@ Partial Public Class SACECertificato2016
             Dim CenDis As cl_SistemaImpiantistico_H = DettagliImpianto.SistemiImpiantistici_H.Find(cen.GUID_SI_H)
 
             For t = 0 To 11
+
+                If IsNothing(daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(t)) Then
+                    daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(t) = New Cert2016DatiCalcoloImpiantoAusiliariElettriciMese
+                End If
 
                 ' Distribution auxiliaries come from the hydronic output of this plant's heating
                 ' system.
@@ -456,8 +460,8 @@ Partial Public Class SACECertificato2016
                         capienteraf += gen.outC.Qgn_out_Stagionale
 
                         For w = 0 To 11
-                            daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w) = New Cert2016DatiCalcoloImpiantoAusiliariElettriciMese
-                            daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w).generazione += (Format(DettagliImpianto.CentraliTermiche(s).generatori_CALCOLO(y).outC.Qaux_gn(w) / 3.6, "#,##0.00"))
+                            If IsNothing(daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w)) Then daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w) = New Cert2016DatiCalcoloImpiantoAusiliariElettriciMese
+                            daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(w).generazione += (Format(DettagliImpianto.CentraliTermiche.Find(risultati.CentraliTermiche_C(s).GUID).generatori_CALCOLO(y).outC.Qaux_gn(w) / 3.6, "#,##0.00"))
                             daticalcolo.impianti(i).servizio.raffrescamento.fabbisogno.valoriMensili(w) += Format(risultati.CentraliTermiche_C(s).generatori_CALCOLO(y).outC.Qgn_out(w) / 3.6, "#,##0.0000")
                         Next
                     Next
@@ -487,8 +491,8 @@ Partial Public Class SACECertificato2016
 
                 'ricerca uta che sono collegate alle centrali 
                 For Each utaItem As cl_UTA In DettagliImpianto.UTA
-                    If CentraliDellaUnità_C.ContainsKey(utaItem.GUID_SI_H) Then
-                        daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(t).uta += (utaItem.OUT_H.Qve_el_Mandata(t) + utaItem.OUT_H.Qve_el_Ripresa(t)) / 3.6
+                    If CentraliDellaUnità_C.ContainsKey(utaItem.GUID_SI_C) Then
+                        daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(t).uta += (utaItem.OUT_C.Qve_el_Mandata(t) + utaItem.OUT_C.Qve_el_Ripresa(t)) / 3.6
                     End If
                 Next
 
