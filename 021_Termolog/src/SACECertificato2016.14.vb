@@ -65,21 +65,23 @@ Partial Public Class SACECertificato2016
 
 
     ''' <summary>
-    ''' Creating the StreamWriter overwrites any earlier file with this name. Every error is
-    ''' swallowed, so the caller gets no sign that the save failed.
+    ''' Creating the StreamWriter overwrites any earlier file with this name. Errors raise to the
+    ''' caller, and the stream is closed either way.
     ''' </summary>
     Public Sub SalvaXML()
 
 
-        On Error Resume Next
         RecuperaNomeXML()
         Dim StreamWrite As New System.IO.StreamWriter(p_nomeFileXML)
-        Dim xmlWriter As New System.Xml.XmlTextWriter(StreamWrite)
-        WriteXml(xmlWriter)
-        ' Closing the XML writer first flushes its buffer to the stream and also closes the
-        ' stream. StreamWrite.Close then has nothing left to do.
-        xmlWriter.Close()
-        StreamWrite.Close()
+        Try
+            Dim xmlWriter As New System.Xml.XmlTextWriter(StreamWrite)
+            WriteXml(xmlWriter)
+            ' Closing the XML writer first flushes its buffer to the stream and also closes the
+            ' stream. StreamWrite.Close then has nothing left to do.
+            xmlWriter.Close()
+        Finally
+            StreamWrite.Close()
+        End Try
 
 
     End Sub
