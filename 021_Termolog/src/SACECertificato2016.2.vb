@@ -256,6 +256,7 @@ Partial Public Class SACECertificato2016
             xmlReader.Read()
             xmlReader.Read()
         End While
+        function_IDCodiceCatastale = 0
         xmlReader.ReadEndElement()
         xmlReader.ReadEndElement()
 
