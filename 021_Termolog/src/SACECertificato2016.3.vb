@@ -236,8 +236,7 @@ Partial Public Class SACECertificato2016
                         Else
                             'POMPE DI CALORE
                             Dim PDC = New SACE2016.typePompaDiCalore()
-                            ' A source not listed here leaves fonteEnergetica at the value it
-                            ' already has.
+                            ' A source not listed here is exported as Item2.
                             Select Case pompaDiCalore.FonteEnergia
                                 Case clPompaDiCalore.E_FonteEnergia.Aria
                                     PDC.fonteEnergetica = SACE2016.Pompaetipo.Item1
@@ -245,7 +244,8 @@ Partial Public Class SACECertificato2016
                                     PDC.fonteEnergetica = SACE2016.Pompaetipo.Item0
                                 Case clPompaDiCalore.E_FonteEnergia.AcquaFaldaFiumeMareLago
                                     PDC.fonteEnergetica = SACE2016.Pompaetipo.Item3
-                                Case clPompaDiCalore.E_FonteEnergia.Aria Or PDC.fonteEnergetica = SACE2016.Pompaetipo.Item2
+                                Case Else
+                                    PDC.fonteEnergetica = SACE2016.Pompaetipo.Item2
                             End Select
 
                             '"temperaturaCutOff": 3,
