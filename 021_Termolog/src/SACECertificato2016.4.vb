@@ -332,7 +332,7 @@ Partial Public Class SACECertificato2016
                         mediaU += SI_H.DistribuzioneIdronica.Tubazioni(i).OUT.U(0)
                     End If
                 Next
-                mediaU = mediaU / 11
+                mediaU = mediaU / 12
 
                 ret.listaTubazioni(i) = New typeCircuitoIdraulicoTubazione
                 ret.listaTubazioni(i).lunghezza = distrib.Tubazioni(i).Lunghezza
@@ -398,6 +398,7 @@ Partial Public Class SACECertificato2016
                 ret.listaCanali(i).tipo = 0
             End If
             ret.listaCanali(i).trasmittanza = Format(distrib.Tubazioni(i).U, "#,##0.00")
+            ReDim ret.listaCanali(i).temperatureUbicazione(11)
 
 
             For j = 0 To 11
@@ -440,6 +441,7 @@ Partial Public Class SACECertificato2016
                 ret.listaTubazioni(i) = New typeCircuitoACSTubazione
                 ret.listaTubazioni(i).lunghezza = CDec(sist.Distribuzione.Tubazioni(i).Lunghezza)
                 ret.listaTubazioni(i).trasmittanza = Format(sist.Distribuzione.Tubazioni(i).Uutente, "#,##0.00")
+                ReDim ret.listaTubazioni(i).temperatureUbicazione(11)
                 ret.listaTubazioni(i).temperatureUbicazione(0) = CDec(sist.Teta_W_avg_W_Ricircolo)
                 ' A pipe counts as insulated when it has at least one insulating layer.
                 If sist.Distribuzione.Tubazioni(i).NStratiIsolanti > 0 Then
