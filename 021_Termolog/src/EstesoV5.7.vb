@@ -58,7 +58,7 @@ Partial Public Class EstesoV5
                         confineesterno.superficieVetrata(ivetrata).secondoInfisso.idComponenteVetrata = "Finestra " & vetrata.Id
 
                         confineesterno.superficieVetrata(ivetrata).secondoInfisso.trasmittanzaInfisso = GetCampoRound(vetrata.Uw, 4)
-                        confineesterno.superficieVetrata(ivetrata).secondoInfisso.perimetroVetro = vetrata.primoGeometria.lg
+                        confineesterno.superficieVetrata(ivetrata).secondoInfisso.perimetroVetro = vetrata.secondoGeometria.lg
                     End If
 
                     ' Plain ReDim gives each monthly array 12 fresh slots, indices 0 to 11.

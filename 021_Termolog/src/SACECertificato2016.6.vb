@@ -105,7 +105,7 @@ Partial Public Class SACECertificato2016
                     confineesterno.superficieVetrata(ivetrata).secondoInfisso.fonteTrasmittanzaInfisso = Cert2016Tipo_Fonte.Progettistacondocumentazione
                     confineesterno.superficieVetrata(ivetrata).secondoInfisso.idComponenteVetrata = "Finestra " & lfin.Id
                     confineesterno.superficieVetrata(ivetrata).secondoInfisso.trasmittanzaInfisso = Me.GetCampoTrasmittanza(lfin.Uw)
-                    confineesterno.superficieVetrata(ivetrata).secondoInfisso.perimetroVetro = lfin.primoGeometria.lg
+                    confineesterno.superficieVetrata(ivetrata).secondoInfisso.perimetroVetro = lfin.secondoGeometria.lg
                 End If
 
                 ' Declaring an upper bound of 11 gives 12 elements, one per month, index 0 to 11.
