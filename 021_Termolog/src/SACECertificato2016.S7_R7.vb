@@ -20,6 +20,7 @@ Partial Public Class SACECertificato2016
 		On Error Resume Next
 
 		'Individua l'unità immobiliare selezionata o, in mancanza, la prima (as EsportaCertificatoXML_Controllo)
+		ui = Nothing
 		If GUID_UI <> "" And GUID_UI <> ed.GUID Then
 			ui = ed.UnitàImmobiliari.Find(GUID_UI)
 		Else

@@ -394,10 +394,10 @@ Partial Public Class SACECertificato2016
 	''' </summary>
 	Public Function EsportaCertificatoXML_Controllo() As String
 
-		' Any runtime error in this method is skipped and execution carries on with the next
-		' statement, so the caller never gets an exception, only the problem lines collected so
-		' far.
-		On Error Resume Next
+		' Any runtime error in this method jumps to the handler at the end, which adds a problem
+		' line, so the caller never gets an exception and never gets an empty result for a failed
+		' check.
+		On Error GoTo ErroreControllo
 
 
 		Dim sb As New StringBuilder
@@ -406,17 +406,16 @@ Partial Public Class SACECertificato2016
 		'Individua l'unità immobiliare selezionata o, in mancanza, la prima
 		'---------------------------------------------------------------------------------------
 
+		ui = Nothing
 		If GUID_UI <> "" And GUID_UI <> ed.GUID Then
 			ui = ed.UnitàImmobiliari.Find(GUID_UI)
 		Else
-			' ui is a field, so if this lookup or the Find above raises, ui keeps the value left
-			' by an earlier call instead of becoming Nothing.
+			' ui is a field, so it is cleared above to drop the value left by an earlier call.
 			ui = ed.UnitàImmobiliari.Item(0)
 		End If
 
 
-		' When no unit is resolved the owner check is skipped and an empty string is returned, the
-		' same result as a unit with no problems.
+		' When no unit is resolved the owner check is skipped and a problem line is returned.
 		If Not ui Is Nothing Then
 
 			'Verifica che esista un proprietario per l'unità immobiliare
@@ -432,9 +431,15 @@ Partial Public Class SACECertificato2016
 				sb.AppendLine(" • Unità immobiliare: manca il proprietario")
 			End If
 
+		Else
+			sb.AppendLine(" • Unità immobiliare: non trovata")
 		End If
 
 		' An empty string means no problems were found.
+		Return sb.ToString
+
+ErroreControllo:
+		sb.AppendLine(" • Controllo non completato: " & Err.Description)
 		Return sb.ToString
 
 	End Function
