@@ -512,6 +512,7 @@ Public Class ctrWizard_ConfrontaSuperbonus
         ' Clicking Crea does not change tab, so the Changing handler does not run for the summary
         ' page on this path. Scenarios are created before Finish is raised.
         If SelectedPage = TabPage.Fine Then
+            If Not RegistraTab(TabPage.Fine) Then Return
             CreaInterventi()
             RaiseEvent Finish(Me, System.EventArgs.Empty)
         Else
