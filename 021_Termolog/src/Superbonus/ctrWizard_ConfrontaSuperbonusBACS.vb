@@ -77,10 +77,17 @@ Public Class ctrWizard_ConfrontaSuperbonusBACS
     On Error Resume Next
     ' Under On Error Resume Next the cursor reset below still runs if the calculation fails.
     UseWaitCursor = True
+    Err.Clear()
     ctrWizard_ConfrontaSuperbonus.WizardSuperbonus.BACS.Calcola(ClGlobal.prog)
 
-    ' The image is read from the temp folder after Calcola, so this must follow it.
-    PanelTarga.BackgroundImage = Strumenti.Immagini.CaricaImmagine(BACS_Immagini.OUTPUT_nomefileImmagine_TabellaEfficienza(ClGlobal.folderTemp))
+    Dim immaginePrecedente As System.Drawing.Image = PanelTarga.BackgroundImage
+    If Err.Number <> 0 Then
+      PanelTarga.BackgroundImage = Nothing
+    Else
+      ' The image is read from the temp folder after Calcola, so this must follow it.
+      PanelTarga.BackgroundImage = Strumenti.Immagini.CaricaImmagine(BACS_Immagini.OUTPUT_nomefileImmagine_TabellaEfficienza(ClGlobal.folderTemp))
+    End If
+    If immaginePrecedente IsNot Nothing AndAlso immaginePrecedente IsNot PanelTarga.BackgroundImage Then immaginePrecedente.Dispose()
     PanelTarga.BackgroundImageLayout = ImageLayout.Zoom
     UseWaitCursor = False
   End Sub
