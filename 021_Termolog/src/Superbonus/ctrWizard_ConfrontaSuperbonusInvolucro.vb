@@ -222,9 +222,9 @@ Public Class ctrWizard_ConfrontaSuperbonusInvolucro
 
         ' The Tag holds a number boxed as Object and is converted to Single here.
         Dim Perc As Single = lblTotale.Tag
-        ' A total of exactly 25 passes. The check is skipped when intervention B or C is selected
+        ' A total of exactly 25 does not pass. The check is skipped when intervention B or C is selected
         ' in WizardSuperbonus.
-        If Perc < 25 Then
+        If Perc <= 25 Then
             If Not WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.B) AndAlso Not WizardSuperbonus(clWizard_ConfrontaSuperbonus.TipoInterventi.C) Then
                 MsgBox("Per accedere a Superbonus 110% devi agire su più del 25% della superficie disperdente.", vbInformation, My.Resources.Attenzione)
                 Return False
