@@ -680,9 +680,8 @@ Public Class clCalcolaVerificheDiLegge_90
         'qualora l'impianto sia presente più di una volta
         If verificaGeneratori Then
             Dim collezioneCentraleTermica As cl_CollezioneCentraleTermica
-            ' checkCT selects the unit's centrals by Me.GUID_Certificazione, not by the GUID of
-            ' risultati.
-            If checkCT Then collezioneCentraleTermica = GetCentraliUI(Me.GUID_Certificazione, guidCentrale) _
+            ' checkCT selects the unit's centrals by the GUID of risultati.
+            If checkCT Then collezioneCentraleTermica = GetCentraliUI(risultati.GUID_Certificazione, guidCentrale) _
             Else collezioneCentraleTermica = GetCentrali(guidCentrale)
             For Each ct As cl_CentraleTermica In collezioneCentraleTermica
                 For Each gen As clGeneratoreBase_XML In ct.generatori_XML
