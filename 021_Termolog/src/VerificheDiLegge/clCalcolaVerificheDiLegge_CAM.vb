@@ -725,7 +725,8 @@ Namespace VerificheDiLegge
 					_componentePerVerifica.Nome = _opache.Descrizione
 					_componentePerVerifica.Descrizione = Materiale.CategoriaCAM_ToString(_opache.Categoria) & " - " & _opache.Descrizione
 					_componentePerVerifica.ValorePrima = _opache.PesoRiciclatoRound
-					_componentePerVerifica.Valore = Math.Round(_opache.PesoRiciclatoRound / _opache.PesoRound * 100, 1)
+					_componentePerVerifica.Valore = 0
+					If _opache.PesoRound > 0 Then _componentePerVerifica.Valore = Math.Round(_opache.PesoRiciclatoRound / _opache.PesoRound * 100, 1)
 					_componentePerVerifica.Limite = clCAM.Limite_Categoria(_opache.Categoria)
 					_componentePerVerifica.Um = "%"
 					_componentePerVerifica.Verificato = _componentePerVerifica.Valore >= _componentePerVerifica.Limite
