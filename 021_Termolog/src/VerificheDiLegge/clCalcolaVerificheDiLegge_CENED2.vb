@@ -40,8 +40,9 @@ Public Class clCalcolaVerificheDiLegge_CENED2
         'qu in sessione viene caricato il risultdato del calcolo CENED+ basta solo rieseguito in batch non in interattivo per animare i dati dei comp2enti CENED+
         On Error Resume Next
 
-        ' Only an existing result file is read. If the read fails, On Error Resume Next leaves
-        ' pXMLCened as it was.
+        ' Only an existing result file is read. If it is missing or the read fails, pXMLCened
+        ' stays Nothing, never the result of an earlier run.
+        pXMLCened = Nothing
         Dim FileXML = CENED20.ClCENED_Plus_2_0.FileXML_RELCALCOLO(GUID_Certificazione)
         If IO.File.Exists(FileXML) Then
             pXMLCened = CENED20.ClCENED_Plus_2_0.GetCalcolo(FileXML)
