@@ -202,6 +202,7 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
         Me.Scenario = _scenario
 
         Me.guidCentrale = Nothing
+        Me.GUID_Scenario = Nothing
         If Me.Scenario IsNot Nothing Then
             Me.guidCentrale = New List(Of String)
             Me.GUID_Scenario = Me.Scenario.GUID
@@ -864,7 +865,7 @@ Public Class clCalcolaVerificheDiLegge_Detrazioni
         ' Per-window pre-intervention rows appear only when the project is not
         ' SuperBonusProgettista. Post-intervention rows always appear. Only windows with an area
         ' above zero are listed, and Tag marks each group.
-        If ClGlobal.prog.SuperBonusProgettista = False Then
+        If ProgettoCorrente.SuperBonusProgettista = False Then
             ev = New clElementoVerificatoCheckList()
             ev.Descrizione = "Area dei serramenti ante intervento"
             ev.Valore1 = Math.Round(AreaSerramenti.AreaAnte, 3)
