@@ -27,10 +27,10 @@ Namespace VerificheDiLegge
         ''' </summary>
         Public ReadOnly Property VerificaRichiesta As Boolean
             Get
-                ' This returns False whenever IstanzaVerifiche is Nothing, even if
-                ' IstanzeVerifiche is set. The list overload clears it, and only the write loops
+                ' This returns False at once only when both IstanzaVerifiche and
+                ' IstanzeVerifiche are Nothing. The list overload clears it, and only the write loops
                 ' assign it afterwards, leaving it at the last element.
-                If IstanzaVerifiche Is Nothing Then Return False
+                If IstanzaVerifiche Is Nothing AndAlso IstanzeVerifiche Is Nothing Then Return False
                 'è da verificare...
                 Select Case TipoVerifica
                     ' Congruità is never required, and nothing is written for it.
