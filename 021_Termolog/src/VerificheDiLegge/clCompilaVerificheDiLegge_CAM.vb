@@ -1319,7 +1319,7 @@ Namespace VerificheDiLegge
                                     Else
                                         NrVerifiche = .IstanzaVerificheCENED2.Muffa.NrVerifiche
                                         NrVerificati = .IstanzaVerificheCENED2.Muffa.NrVerificati
-                                        TotaleVerificato = .IstanzaVerificheCENED2.Muffa.Verificata
+                                        TotaleVerificato = TotaleVerificato AndAlso .IstanzaVerificheCENED2.Muffa.Verificata
 
                                     End If
                                     AggiungiRiga_CheckList(E_TABELLE_VERIFICHE.Muffa, NrVerifiche, NrVerificati)
@@ -1354,7 +1354,7 @@ Namespace VerificheDiLegge
                                     Else
                                         NrVerifiche = .IstanzaVerifiche90.Muffa.NrVerifiche
                                         NrVerificati = .IstanzaVerifiche90.Muffa.NrVerificati
-                                        TotaleVerificato = .IstanzaVerifiche90.Muffa.Verificata
+                                        TotaleVerificato = TotaleVerificato AndAlso .IstanzaVerifiche90.Muffa.Verificata
 
                                     End If
                                     AggiungiRiga_CheckList(E_TABELLE_VERIFICHE.Muffa, NrVerifiche, NrVerificati)
