@@ -37,7 +37,7 @@ Namespace VerificheDiLegge
         End Sub
         Protected Overrides Sub CalcolaVerifiche(ByVal _GUID_Certificazione As String, Optional _GUID_Scenario As String = "")
             ' With On Error Resume Next, a failure in construction or calculation does not stop
-            ' the method. Execution goes on to the next statement.
+            ' the method at once. At the end the stored results are cleared and the error is raised again.
             On Error Resume Next
             ' The calculation instance is created once and reused on later calls. It keeps the
             ' project, temp folder and building it was built with.
@@ -49,6 +49,12 @@ Namespace VerificheDiLegge
             ' Each run replaces the stored results with the calculation output. These results
             ' drive every table written afterwards.
             IstanzaVerifiche = IstanzaCalcolo.VerificheLeggeCENED2
+            If Err.Number <> 0 Then
+                Dim Errore As Exception = Err.GetException()
+                IstanzaVerifiche = Nothing
+                On Error GoTo 0
+                Throw Errore
+            End If
 
 
         End Sub
