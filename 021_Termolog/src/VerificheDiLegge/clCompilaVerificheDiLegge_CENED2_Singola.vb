@@ -69,14 +69,16 @@ Namespace VerificheDiLegge
     Public Overloads Sub ScriviVerificheDiLegge(verifica As clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE, _GUID_Certificazione As String, _
                                       Optional _GUID_Scenario As String = "", Optional progressBar As DevComponents.DotNetBar.Controls.ProgressBarX = Nothing, _
                                       Optional lblStato As System.Windows.Forms.Label = Nothing)
-      ' With On Error Resume Next, a failure in the calculation does not stop the call. Writing
-      ' still runs on whatever IstanzaVerifiche then holds.
+      ' With On Error Resume Next, a failure in the calculation does not stop the call. If it
+      ' fails, IstanzaVerifiche is cleared and writing runs with no results.
       On Error Resume Next
       TipoVerifica = verifica
       GUID_Certificazione = _GUID_Certificazione
       Progress = progressBar
       Stato = lblStato
+      Err.Clear()
       CalcolaVerifiche(_GUID_Certificazione, _GUID_Scenario)
+      If Err.Number <> 0 Then IstanzaVerifiche = Nothing
       ScriviVerificheDiLegge(True)
     End Sub
 
