@@ -2,7 +2,7 @@ Imports Termolog.VerificheDiLegge
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 86 (B): a failed check keeps the CAM checklist failed.
+' Issue 86 (B): a failed check keeps the CAM checklist failed, and an unreadable saved check file is released.
 Public Class Issue86BTests
 
     Private Shared Function NuovoProgetto() As String
@@ -31,6 +31,23 @@ Public Class Issue86BTests
                 Assert.Contains(testo, Function(t) t IsNot Nothing AndAlso t.StartsWith("VERIFICA NON SUPERATA"))
                 Assert.DoesNotContain(testo, Function(t) t IsNot Nothing AndAlso t.StartsWith("Verifica superata"))
             End Using
+        Finally
+            IO.Directory.Delete(cartella, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Legge90_FileIlleggibileNonRestaApertoEVieneRiscritto()
+        Dim cartella = NuovoProgetto()
+        Try
+            Dim file = clVerificheLegge90.RecuperaNomeXML(cartella, "CERT", "S1")
+            IO.File.WriteAllText(file, "<altro/>")
+            Assert.ThrowsAny(Of Exception)(Function() clVerificheLegge90.DeSerialize("CERT", "S1"))
+
+            Dim v As New clVerificheLegge90
+            v.Ep.VerificaRichiesta = True
+            v.Serialize("CERT", "S1")
+            Assert.True(clVerificheLegge90.DeSerialize("CERT", "S1").Ep.VerificaRichiesta)
         Finally
             IO.Directory.Delete(cartella, True)
         End Try

@@ -380,8 +380,8 @@ Namespace VerificheDiLegge
         End Function
         '******************************************************************************
         Overloads Sub Serialize(ByVal GUID_Certificazione As String, Optional ByVal GUID_SCENARIO As String = "")
-            ' Every error in this method is swallowed, so the caller is not told when the file
-            ' could not be created or written. FileMode.Create replaces any earlier file with the
+            ' An error does not stop this method, so the stream is still closed; the last error is
+            ' then raised to the caller. FileMode.Create replaces any earlier file with the
             ' same name.
             On Error Resume Next
 
@@ -394,6 +394,11 @@ Namespace VerificheDiLegge
             Dim objXMLserial As New XmlSerializer(GetType(clVerificheLegge90))
             objXMLserial.Serialize(objStreamWriter, Me)
             objStreamWriter.Close()
+            If Err.Number <> 0 Then
+                Dim exSalvataggio As Exception = Err.GetException()
+                On Error GoTo 0
+                Throw exSalvataggio
+            End If
         End Sub
         '******************************************************************************
         Overloads Shared Function DeSerialize(ByVal GUID_Certificazione As String, Optional ByVal GUID_SCENARIO As String = "") As clVerificheLegge90
@@ -409,8 +414,11 @@ Namespace VerificheDiLegge
             Dim objStreamReader As New IO.FileStream(NomeXML, IO.FileMode.Open)
 
             Dim objVerifielleCal As clVerificheLegge90
-            objVerifielleCal = CType(objXMLserial.Deserialize(objStreamReader), clVerificheLegge90)
-            objStreamReader.Close()
+            Try
+                objVerifielleCal = CType(objXMLserial.Deserialize(objStreamReader), clVerificheLegge90)
+            Finally
+                objStreamReader.Close()
+            End Try
 
 
             ' Both identifiers are set after loading, so the result always carries the key used to
@@ -616,8 +624,8 @@ Namespace VerificheDiLegge
         End Function
         '******************************************************************************
         Overloads Sub Serialize(ByVal GUID_Certificazione As String)
-            ' Every error in this method is swallowed, so the caller is not told when the file
-            ' could not be written. FileMode.Create replaces any earlier CAM file for this
+            ' An error does not stop this method, so the stream is still closed; the last error is
+            ' then raised to the caller. FileMode.Create replaces any earlier CAM file for this
             ' certificazione.
             On Error Resume Next
 
@@ -626,6 +634,11 @@ Namespace VerificheDiLegge
             Dim objXMLserial As New XmlSerializer(GetType(clVerificheLeggeCAM))
             objXMLserial.Serialize(objStreamWriter, Me)
             objStreamWriter.Close()
+            If Err.Number <> 0 Then
+                Dim exSalvataggio As Exception = Err.GetException()
+                On Error GoTo 0
+                Throw exSalvataggio
+            End If
         End Sub
         '******************************************************************************
         Overloads Shared Function DeSerialize(ByVal GUID_Certificazione As String) As clVerificheLeggeCAM
@@ -638,8 +651,11 @@ Namespace VerificheDiLegge
             Dim objStreamReader As New IO.FileStream(NomeXML, IO.FileMode.Open)
 
             Dim objVerifielleCAM As clVerificheLeggeCAM
-            objVerifielleCAM = CType(objXMLserial.Deserialize(objStreamReader), clVerificheLeggeCAM)
-            objStreamReader.Close()
+            Try
+                objVerifielleCAM = CType(objXMLserial.Deserialize(objStreamReader), clVerificheLeggeCAM)
+            Finally
+                objStreamReader.Close()
+            End Try
 
 
             ' The identifier is set from the argument after loading. The returned object, and each

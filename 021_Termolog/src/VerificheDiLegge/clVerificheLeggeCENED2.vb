@@ -26,6 +26,11 @@ Namespace VerificheDiLegge
             Dim objXMLserial As New XmlSerializer(GetType(clVerificheLeggeCENED2))
             objXMLserial.Serialize(objStreamWriter, Me)
             objStreamWriter.Close()
+            If Err.Number <> 0 Then
+                Dim exSalvataggio As Exception = Err.GetException()
+                On Error GoTo 0
+                Throw exSalvataggio
+            End If
         End Sub
 
         Overloads Shared Function DeSerialize(ByVal GUID_Certificazione As String, Optional ByVal GUID_SCENARIO As String = "") As clVerificheLeggeCENED2
@@ -34,8 +39,12 @@ Namespace VerificheDiLegge
 
             Dim objXMLserial As New XmlSerializer(GetType(clVerificheLeggeCENED2))
             Dim objStreamReader As New IO.FileStream(NomeXML, IO.FileMode.Open)
-            Dim verifiche As clVerificheLeggeCENED2 = CType(objXMLserial.Deserialize(objStreamReader), clVerificheLeggeCENED2)
-            objStreamReader.Close()
+            Dim verifiche As clVerificheLeggeCENED2
+            Try
+                verifiche = CType(objXMLserial.Deserialize(objStreamReader), clVerificheLeggeCENED2)
+            Finally
+                objStreamReader.Close()
+            End Try
 
             verifiche.GUID_Certificazione = GUID_Certificazione
             verifiche.GUID_SCENARIO = GUID_SCENARIO

@@ -79,8 +79,8 @@ Namespace VerificheDiLegge
     ''' <param name="GUID_Certificazione"></param>
     ''' <remarks></remarks>
     Public Sub Serialize(ByVal GUID_Certificazione As String, Optional ByVal GUID_SCENARIO As String = "")
-        ' Errors are skipped, so a failure to open or write the file returns without raising to
-        ' the caller.
+        ' An error does not stop this method, so the stream is still closed; the last error is
+        ' then raised to the caller.
         On Error Resume Next
 
         Dim percorso As String = RecuperaNomeXML(Archivi.ClGlobal.folderTemp, GUID_Certificazione, GUID_SCENARIO)
@@ -90,6 +90,11 @@ Namespace VerificheDiLegge
         Dim x As New XmlSerializer(GetType(clVerificheLeggeDetrazioni))
         x.Serialize(fs, Me)
         fs.Close()
+        If Err.Number <> 0 Then
+            Dim exSalvataggio As Exception = Err.GetException()
+            On Error GoTo 0
+            Throw exSalvataggio
+        End If
 
     End Sub
 
