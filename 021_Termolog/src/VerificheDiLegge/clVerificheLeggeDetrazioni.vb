@@ -111,9 +111,10 @@ Namespace VerificheDiLegge
         If File.Exists(percorso) = False Then Return Nothing
 
         Dim x As New XmlSerializer(GetType(clVerificheLeggeDetrazioni))
-        Dim fs As New FileStream(percorso, FileMode.Open)
-        Dim RecuperaElementi As clVerificheLeggeDetrazioni = x.Deserialize(fs)
-        fs.Close()
+        Dim RecuperaElementi As clVerificheLeggeDetrazioni
+        Using fs As New FileStream(percorso, FileMode.Open)
+            RecuperaElementi = x.Deserialize(fs)
+        End Using
 
         'per compatibilità successiva al 15/02/2022 devono essere presenti sia nullo che lo SCENARIO
         RecuperaElementi.GUID_Certificazione = GUID_Certificazione
