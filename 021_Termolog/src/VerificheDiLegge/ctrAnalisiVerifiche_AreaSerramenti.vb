@@ -53,8 +53,8 @@ Public Class ctrAnalisiVerifiche_AreaSerramenti
     End Sub
 
     ''' <summary>
-    ''' The empty ante-area check runs only for the designer profile and the replacement check only
-    ''' for the certifier profile. Message 3 is shown when neither check stops.
+    ''' The empty ante-area check runs only for the designer profile and the replacement check
+    ''' for the designer and certifier profiles. Message 3 is shown when neither check stops.
     ''' </summary>
     Private Sub CercaSoluzione()
         Try
@@ -67,7 +67,7 @@ Public Class ctrAnalisiVerifiche_AreaSerramenti
             End If
 
             'professionista e certificatore controllano la sostituzione
-            If clGlobal.prog.SuperBonusCertificatore Then
+            If clGlobal.prog.SuperBonusProgettista OrElse clGlobal.prog.SuperBonusCertificatore Then
                 If SerramentiConStessaSostituzione() Then
                     SetMessaggio(2)
                     Exit Sub
