@@ -846,7 +846,7 @@ Namespace VerificheDiLegge
       ' that prefix on their Tag. Nothing is returned when no entry matches.
       Dim key As String = servizio & "|"
 
-      For index As UInt16 = 0 To verificaEta.ElementiVerificati.Count
+      For index As Integer = 0 To verificaEta.ElementiVerificati.Count - 1
         If verificaEta.ElementiVerificati(index).Tag.StartsWith(key) Then Return verificaEta.ElementiVerificati(index)
       Next
 
