@@ -186,8 +186,10 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
         lblSeleziona.Visible = cmbUI.Items.Count > 1 OrElse cmbTipo.Items.Count > 1
         Line2.Visible = cmbUI.Items.Count > 1 OrElse cmbTipo.Items.Count > 1
 
-        If cmbTipo.Items.Count > 1 Then
+        If cmbUI.Items.Count > 1 AndAlso cmbTipo.Items.Count > 1 Then
             lblSeleziona.Text = "Seleziona l’unità immobiliare e la tipologia di verifica che devo analizzare"
+        ElseIf cmbTipo.Items.Count > 1 Then
+            lblSeleziona.Text = "Seleziona la tipologia di verifica che devo analizzare"
         Else
             lblSeleziona.Text = "Seleziona l’unità immobiliare che devo analizzare"
         End If
@@ -494,6 +496,7 @@ Public Class ctrAnalisiVerifiche_EfficienzaGen
 
         ' No Exit For here, so when a centrale has several heat pumps in the intervention, the
         ' last one in generatori_XML supplies the name and Pn.
+        If ct.generatori_XML Is Nothing Then ct.Carica_INPUT_Generatori(ClGlobal.edificio, ClGlobal.prog, ClGlobal.folderTemp, connection:=Nothing)
         For Each gen In ct.generatori_XML
             If gen.OggettoIntervento = False AndAlso ScenarioCollettivo Is Nothing Then Continue For
 

@@ -234,8 +234,10 @@ Public Class ctrAnalisiVerifiche_Emilia
                 Line2.Visible = cmbUI.Items.Count > 1 OrElse
                                     cmbGen.Items.Count > 1 OrElse
                                     cmbTipo.Items.Count > 1
-                If cmbGen.Items.Count > 1 OrElse cmbTipo.Items.Count > 1 Then
+                If cmbUI.Items.Count > 1 AndAlso (cmbGen.Items.Count > 1 OrElse cmbTipo.Items.Count > 1) Then
                     lblSeleziona.Text = "Seleziona l’unità immobiliare e tipo di verifica che devo analizzare"
+                ElseIf cmbGen.Items.Count > 1 OrElse cmbTipo.Items.Count > 1 Then
+                    lblSeleziona.Text = "Seleziona il tipo di verifica da analizzare"
                 Else
                     lblSeleziona.Text = "Seleziona l’unità immobiliare che devo analizzare"
                 End If

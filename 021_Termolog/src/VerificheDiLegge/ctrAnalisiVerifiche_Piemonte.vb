@@ -224,8 +224,10 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
         Me.lblSeleziona.Visible = cmbUI.Items.Count > 1 OrElse cmbPiemonte.Items.Count > 1
         Me.Line2.Visible = cmbUI.Items.Count > 1 OrElse cmbPiemonte.Items.Count > 1
 
-        If cmbPiemonte.Items.Count > 1 Then
+        If cmbUI.Items.Count > 1 AndAlso cmbPiemonte.Items.Count > 1 Then
             lblSeleziona.Text = "Seleziona l’unità immobiliare e la tipologia di struttura che devo analizzare"
+        ElseIf cmbPiemonte.Items.Count > 1 Then
+            lblSeleziona.Text = "Seleziona la tipologia di struttura che devo analizzare"
         Else
             lblSeleziona.Text = "Seleziona l’unità immobiliare che devo analizzare"
         End If
@@ -291,8 +293,10 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
                 Me.lblSeleziona.Visible = cmbUI.Items.Count > 1 OrElse cmbPiemonte.Items.Count > 1 OrElse cmbTipo.Items.Count > 1
                 Me.Line2.Visible = cmbUI.Items.Count > 1 OrElse cmbPiemonte.Items.Count > 1 OrElse cmbTipo.Items.Count > 1
 
-                If cmbPiemonte.Items.Count > 1 OrElse cmbTipo.Items.Count > 1 Then
+                If cmbUI.Items.Count > 1 AndAlso (cmbPiemonte.Items.Count > 1 OrElse cmbTipo.Items.Count > 1) Then
                     lblSeleziona.Text = "Seleziona l’unità immobiliare e la tipologia di struttura che devo analizzare"
+                ElseIf cmbPiemonte.Items.Count > 1 OrElse cmbTipo.Items.Count > 1 Then
+                    lblSeleziona.Text = "Seleziona la tipologia di struttura che devo analizzare"
                 Else
                     lblSeleziona.Text = "Seleziona l’unità immobiliare che devo analizzare"
                 End If
