@@ -155,6 +155,12 @@ Public Class ctrAnalisiVerifiche_Emilia
         On Error Resume Next
 
         Dim tag = GUID_UI
+        ' The certification results are computed once per unit and cached. CercaSoluzioneEtaU
+        ' reads them for the envelope test, so the entry must exist before that runs.
+        If RisultatiCertificazione Is Nothing Then RisultatiCertificazione = New Dictionary(Of String, clCertificazione_OUTPUT)
+        If Not RisultatiCertificazione.ContainsKey(tag) Then
+            RisultatiCertificazione.Add(tag, CaricaCertificazione(tag))
+        End If
         cmbTipo.BeginUpdate()
         cmbTipo.Items.Clear()
         Dim voce As clElementoComboInfoAggiuntiva
@@ -184,13 +190,6 @@ Public Class ctrAnalisiVerifiche_Emilia
                             cmbTipo.Items.Count > 1
         Line2.Visible = cmbUI.Items.Count > 1 OrElse
                             cmbTipo.Items.Count > 1
-
-        ' The certification results are computed once per unit and cached. CercaSoluzioneEtaU
-        ' reads them for the envelope test, so the entry must exist before that runs.
-        If RisultatiCertificazione Is Nothing Then RisultatiCertificazione = New Dictionary(Of String, clCertificazione_OUTPUT)
-        If Not RisultatiCertificazione.ContainsKey(tag) Then
-            RisultatiCertificazione.Add(tag, CaricaCertificazione(tag))
-        End If
     End Sub
 
     ''' <summary>
