@@ -634,7 +634,7 @@ Public Class ctrAnalisiVerifiche_Eta
 
         For iRow = 0 To Grid_Dati.RowCount
             For iCol = 1 To Grid_Dati.ColCount
-                s.Append(Grid_Dati.Item(iCol, iRow).Text)
+                s.Append(Grid_Dati.Item(iRow, iCol).Text)
                 s.Append(vbTab & vbTab)
             Next
 
@@ -1203,7 +1203,11 @@ Public Class ctrAnalisiVerifiche_Eta
     ''' </summary>
     Private Sub cmbUI_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbUI.SelectedIndexChanged
         If cmbUI.Tag = "A" Then Exit Sub
+        cmbTipo.Tag = "A"
         CaricaUI()
+        cmbTipo.Tag = ""
+        CaricaServizio()
+        CercaSoluzione()
     End Sub
 
     ''' <summary>
