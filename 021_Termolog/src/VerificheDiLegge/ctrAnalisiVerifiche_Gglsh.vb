@@ -123,6 +123,8 @@ Public Class ctrAnalisiVerifiche_Gglsh
         ' Nothing outside SoloCERTIFICAZIONE or without a scenario; then every intervento flag is
         ' False and only the non-scenario messages can appear.
         Me.SchermatureIntervento = Nothing
+        Me.DictSerramenti = Nothing
+        Me.DictSchermature = Nothing
         If (TERMOLOG.Archivi.ClGlobal.prog.SoloCERTIFICAZIONE) Then
             If (Me.ScenarioCollettivo IsNot Nothing) Then Me.SchermatureIntervento = Me.ScenarioCollettivo.GetSchermature()
         End If
