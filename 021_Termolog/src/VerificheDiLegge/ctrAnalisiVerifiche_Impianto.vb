@@ -141,8 +141,10 @@ Partial Public Class ctrAnalisiVerifiche_Impianto
         PanelTipo.Visible = cmbTipo.Items.Count > 1
         lblSeleziona.Visible = cmbUI.Items.Count > 1 OrElse cmbTipo.Items.Count > 1
         Line2.Visible = cmbUI.Items.Count > 1 OrElse cmbTipo.Items.Count > 1
-        If cmbTipo.Items.Count > 1 Then
+        If cmbTipo.Items.Count > 1 AndAlso cmbUI.Items.Count > 1 Then
             lblSeleziona.Text = "Seleziona l’unità immobiliare e la tipologia di verifica che devo analizzare"
+        ElseIf cmbTipo.Items.Count > 1 Then
+            lblSeleziona.Text = "Seleziona la tipologia di verifica che devo analizzare"
         Else
             lblSeleziona.Text = "Seleziona l’unità immobiliare che devo analizzare"
         End If
