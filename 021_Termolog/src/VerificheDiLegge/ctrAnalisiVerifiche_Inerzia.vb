@@ -169,10 +169,10 @@ Public Class ctrAnalisiVerifiche_Inerzia
         Next
 
         lblTestoSoluzione.Text = "Per superare la verifica puoi: " & ControlliStringhe.HTML_BreakLine &
-            ControlliStringhe.ElencoPuntato & "  inserire una <b>barriera al vapore sul lato interno dello strato isolante</b>" & ControlliStringhe.HTML_BreakLine &
-            ControlliStringhe.ElencoPuntato & "  <b>spostare lo strato isolante verso l’esterno</b> della struttura" & ControlliStringhe.HTML_BreakLine &
-            ControlliStringhe.ElencoPuntato & "  disporre gli strati di <b>materiale in ordine crescente di resistenza termica dall’interno all’esterno</b>" & ControlliStringhe.HTML_BreakLine &
-            ControlliStringhe.ElencoPuntato & "  disporre gli strati di <b>materiale in ordine decrescente di resistenza al vapore dall’interno all’esterno</b>"
+            ControlliStringhe.ElencoPuntato & "  <b>aumentare la massa superficiale Ms</b> della struttura, inserendo o ispessendo strati di materiale pesante (es. laterizio, calcestruzzo)" & ControlliStringhe.HTML_BreakLine &
+            ControlliStringhe.ElencoPuntato & "  <b>ridurre la trasmittanza termica periodica YIE</b> aumentando lo spessore dello strato isolante" & ControlliStringhe.HTML_BreakLine &
+            ControlliStringhe.ElencoPuntato & "  utilizzare <b>isolanti ad alta densità e alto calore specifico</b> (es. fibra di legno) per aumentare lo sfasamento dell’onda termica" & ControlliStringhe.HTML_BreakLine &
+            ControlliStringhe.ElencoPuntato & "  <b>disporre gli strati massivi verso l’interno</b> della struttura per aumentarne lo smorzamento"
     End Sub
 #End Region
 
