@@ -143,6 +143,11 @@ Public Class ctrAnalisiVerifiche_Milano
         Dim GUID As String = GUID_UI
         Dim I As clElementoComboInfoAggiuntiva
 
+        ' Certification results are cached per GUID and loaded once. An entry already present is
+        ' never reloaded.
+        If RisultatiCertificazione Is Nothing Then RisultatiCertificazione = New Generic.Dictionary(Of String, clCertificazione_OUTPUT)
+        If Not RisultatiCertificazione.ContainsKey(GUID) Then RisultatiCertificazione.Add(GUID, CaricaCertificazione(GUID))
+
         cmbTipo.BeginUpdate()
         cmbTipo.Items.Clear()
 
@@ -200,10 +205,6 @@ Public Class ctrAnalisiVerifiche_Milano
             lblSeleziona.Text = "Seleziona l’unità immobiliare che devo analizzare"
         End If
 
-        ' Certification results are cached per GUID and loaded once. An entry already present is
-        ' never reloaded.
-        If RisultatiCertificazione Is Nothing Then RisultatiCertificazione = New Generic.Dictionary(Of String, clCertificazione_OUTPUT)
-        If Not RisultatiCertificazione.ContainsKey(GUID) Then RisultatiCertificazione.Add(GUID, CaricaCertificazione(GUID))
     End Sub
 
     Private Sub CaricaTipologia()
@@ -432,7 +433,7 @@ Public Class ctrAnalisiVerifiche_Milano
         ' followed by "|".
         Dim str As String = CInt(servizio) & "|"
 
-        For i As UShort = 0 To verificaEta.ElementiVerificati.Count
+        For i As Integer = 0 To verificaEta.ElementiVerificati.Count - 1
             If verificaEta.ElementiVerificati(i).Tag.StartsWith(str) Then Return verificaEta.ElementiVerificati(i)
         Next
         Return Nothing
