@@ -700,7 +700,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
     Private Function StrutturaMaggioreLimite(verifica As List(Of clElementoVerificato), ByRef struttura As clElementoVerificato) As Boolean
         On Error Resume Next
         ' Returns the first unverified entry, not the one with the largest value.
-        For i As UInt16 = 0 To CType(verifica.Count - 1, UInt16)
+        For i As Integer = 0 To verifica.Count - 1
             If Not verifica(i).Verificato Then
                 struttura = verifica(i)
                 Return True
