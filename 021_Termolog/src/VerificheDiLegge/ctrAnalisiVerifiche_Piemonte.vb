@@ -417,7 +417,6 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
 
         ' Falls back to the entry with the largest U×A share when no earlier rule matched.
         strutturaU = StrutturaMaggioreUperA(verifica)
-        'La struttura per forza superiore al limite.
         If strutturaU IsNot Nothing Then
             'Messaggio per i serramenti
             If Tipologia = TipologiaStruttureU.Serramenti Then
@@ -455,7 +454,7 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
     End Function
 
     ''' <summary>
-    ''' Cerca la struttura con il rapporto UperA maggiore e superiore al limite.
+    ''' Cerca la struttura con il rapporto UperA maggiore.
     ''' </summary>
     ''' <param name="verifica">La verifica in esma.</param>
     ''' <returns>La struttura cercata, altrimenti Nothing.</returns>
@@ -468,7 +467,6 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
         Dim struttura As VerificaUMedia.Struttura_VerificaU = Nothing
 
         For Each strutturaU In verifica.Strutture
-            If Not strutturaU.U > limite Then Continue For
             If Not strutturaU.UperA > UA Then Continue For
 
             UA = strutturaU.UperA
@@ -477,8 +475,8 @@ Partial Public Class ctrAnalisiVerifiche_Piemonte
 
         'Se il U maggiore è su PONTE mi fermo.
         For Each strutturaU In verifica.Ponti
-            ' Bridges are compared without the limit test. A bridge with a larger UperA replaces
-            ' any structure found above.
+            ' Bridges compete on UperA alone, as structures do. A bridge with a larger UperA
+            ' replaces any structure found above.
             If Not strutturaU.UperA > UA Then Continue For
 
             UA = strutturaU.UperA

@@ -262,8 +262,7 @@ Namespace VerificheDiLegge
                     End If
                     Exit Sub
                 End If
-                If VerificaPerDetrazioni Then Exit Sub
-                If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento AndAlso Not SerramentiInVerifica() AndAlso PonteDiSerramento(verifica, Str_VerificaU) Then
+                If Not VerificaPerDetrazioni AndAlso ClGlobal.edificio.CENTRALIZZATO_Riscaldamento AndAlso Not SerramentiInVerifica() AndAlso PonteDiSerramento(verifica, Str_VerificaU) Then
                     SetMessaggio(2, Str_VerificaU.ToString)
                     Exit Sub
                 End If
@@ -320,14 +319,12 @@ Namespace VerificheDiLegge
                 Dim SuperUperA As Single = Single.MinValue
                 Dim struttura As VerificaUMedia.Struttura_VerificaU = Nothing
                 For Each s In .Strutture
-                    If s.U > LimiteUMedia Then
-                        If s.UperA > SuperUperA Then
-                            SuperUperA = s.UperA
-                            struttura = s
-                        End If
+                    If s.UperA > SuperUperA Then
+                        SuperUperA = s.UperA
+                        struttura = s
                     End If
                 Next
-                ' Bridges compete on U×A alone, without the U-limit filter used for structures.
+                ' Bridges compete on U×A alone, as structures do.
                 For Each s In .Ponti
                     If s.UperA > SuperUperA Then
                         SuperUperA = s.UperA
