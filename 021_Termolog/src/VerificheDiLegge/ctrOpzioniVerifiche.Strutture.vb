@@ -147,11 +147,11 @@ Partial Public Class frmOpzioniVerifiche
         On Error Resume Next
 
         pStep = 1
+        SettaTab_RispettoIntervento()
+
         SetStep()
 
         MostraRelazione()
-
-        SettaTab_RispettoIntervento()
 
     End Sub
 
@@ -541,9 +541,10 @@ Partial Public Class frmOpzioniVerifiche
                 e.Cancel = True
                 Exit Sub
             Else
-                ' Abandoning reverts the report control's edits and marks the dialog as cancelled.
+                ' Abandoning reverts the report control's edits and marks the dialog as cancelled,
+                ' unless a jump to another tab was requested.
                 If ctrRelazione IsNot Nothing Then ctrRelazione.Annulla()
-                Me.DialogResult = DialogResult.Cancel
+                If Me.DialogResult <> DialogResult.Retry Then Me.DialogResult = DialogResult.Cancel
             End If
         End If
 
