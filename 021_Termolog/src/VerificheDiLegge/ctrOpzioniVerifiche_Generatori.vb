@@ -454,7 +454,7 @@ Public Class ctrOpzioniVerifiche_Generatori
                         CType(nGen.Cells(2).HostedControl, RensaTra.Controlli.LogicalTextBox).Value = infoGenXML.Pn(False, False)
                     End If
                     If ClGlobal.prog.SuperBonusProgettista Then
-                        CType(nGen.Cells(8).HostedItem, ComboBoxItem).Text = infoGenXML.CategoriaSostituito
+                        CType(nGen.Cells(8).HostedItem, ComboBoxItem).SelectedItem = infoGenXML.CategoriaSostituito
                         If nGen.Cells(9).HostedControl IsNot Nothing Then
                             CType(nGen.Cells(9).HostedControl, RensaTra.Controlli.LogicalTextBox).Value = infoGenXML.PnSostituito
                         End If
@@ -609,9 +609,8 @@ Public Class ctrOpzioniVerifiche_Generatori
         ' the enabled state. OggettoIntervento is always written.
         If nodoStru.Cells(2).HostedControl IsNot Nothing AndAlso nodoStru.Cells(2).HostedControl.Enabled Then genXML.SetPn(CType(nodoStru.Cells(2).HostedControl, RensaTra.Controlli.LogicalTextBox).Value, False, False)
         If ClGlobal.prog.SuperBonusProgettista Then
-            ' The combo's SelectedIndex is stored, so the item order in SetNodoComboTipoGeneratore
-            ' is the stored code; loading sets the text instead.
-            If nodoStru.Cells(8).HostedItem IsNot Nothing Then genXML.CategoriaSostituito = CType(nodoStru.Cells(8).HostedItem, ComboBoxItem).SelectedIndex
+            ' The text of the selected item is stored; loading selects the item with that text.
+            If nodoStru.Cells(8).HostedItem IsNot Nothing Then genXML.CategoriaSostituito = CType(nodoStru.Cells(8).HostedItem, ComboBoxItem).SelectedItem
             If nodoStru.Cells(9).HostedControl IsNot Nothing Then genXML.PnSostituito = CType(nodoStru.Cells(9).HostedControl, RensaTra.Controlli.LogicalTextBox).Value
         End If
 
@@ -676,7 +675,7 @@ Public Class ctrOpzioniVerifiche_Generatori
         On Error Resume Next
 
         Dim cb As New ComboBoxItem
-        ' Items are stored by position. Keep the order and add new entries only at the end.
+        ' Items are stored by their text, as ctrGEN_DatiIntervento stores them.
         cb.Items.Add("Caldaia standard")
         cb.Items.Add("Caldaia a bassa temperatura")
         cb.Items.Add("Caldaia a condensazione e gas")
