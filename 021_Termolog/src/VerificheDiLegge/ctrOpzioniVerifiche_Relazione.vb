@@ -836,7 +836,7 @@ Public Class ctrOpzioniVerifiche_Relazione
     Private Sub BackupProgettoPrepara()
         On Error Resume Next
 
-        ' The list positions 0-10 must match BackupProgettoRipristina one for one; adding a field
+        ' The list positions 0-11 must match BackupProgettoRipristina one for one; adding a field
         ' means appending it in both places.
         Me.BackupProgetto.Clear()
         BackupProgetto.Add(Archivi.ClGlobal.prog.DIA)
@@ -854,6 +854,7 @@ Public Class ctrOpzioniVerifiche_Relazione
 
         BackupProgetto.Add(CStr(Archivi.ClGlobal.prog.PrimoLivello_Piemonte))
         BackupProgetto.Add(CStr(Archivi.ClGlobal.prog.Manutenzione_Piemonte))
+        BackupProgetto.Add(CStr(Archivi.ClGlobal.prog.annoDataDIA))
 
     End Sub
     Private Sub BackupProgettoRipristina()
@@ -874,6 +875,7 @@ Public Class ctrOpzioniVerifiche_Relazione
 
         Archivi.ClGlobal.prog.PrimoLivello_Piemonte = BackupProgetto(9)
         Archivi.ClGlobal.prog.Manutenzione_Piemonte = BackupProgetto(10)
+        Archivi.ClGlobal.prog.annoDataDIA = BackupProgetto(11)
 
 
     End Sub
