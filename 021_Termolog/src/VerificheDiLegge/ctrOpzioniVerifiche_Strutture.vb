@@ -235,6 +235,17 @@ Public Class ctrOpzioniVerifiche_Strutture
         pDizioPercorsi.Add(nodo.Name, nodo.Name)
         Albero.Nodes.Add(nodo)
 
+        'Vetri
+        '*************************************************************************************************************************************
+        nodo = New DevComponents.AdvTree.Node
+        nodo.Style = pStyleNorm2
+        nodo.Text = My.Resources.Vetri
+        nodo.Name = chiaveVETRO
+        nodo.Image = My.Resources.Resources.vetro_16
+        nodo.Selectable = False
+        pDizioPercorsi.Add(nodo.Name, nodo.Name)
+        Albero.Nodes.Add(nodo)
+
         'Pavimenti
         '*************************************************************************************************************************************
         nodo = New DevComponents.AdvTree.Node
