@@ -71,8 +71,7 @@ Public Class ctrVerificaDetrazione
             Return stato
         End Get
         Set(ByVal value As STATO_VERIFICA)
-            ' Any status change hides the analysis icon, so code that shows the icon must run
-            ' after the status is set.
+            ' Any status change hides the analysis icon; only a failed check shows it again.
             stato = value
             picAnalisi.Visible = False
             Select Case stato
@@ -85,6 +84,7 @@ Public Class ctrVerificaDetrazione
                 Case STATO_VERIFICA.NonVerificato
                     picStato.Image = My.Resources.Resources.punto_rosso_24
                     Me.Note = "Verifica non superata"
+                    picAnalisi.Visible = True
             End Select
         End Set
     End Property

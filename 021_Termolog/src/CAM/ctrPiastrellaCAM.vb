@@ -77,7 +77,7 @@ Public Class ctrPiastrellaCAM
         End Get
         Set(value As STATO_VERIFICA)
             stato = value
-            ' Every assignment hides the analysis icon, whatever the new state.
+            ' Every assignment hides the analysis icon; only a failed check shows it again.
             picAnalisi.Visible = False
             ' There is no Case Else: any other value keeps the previous image and note.
             Select Case stato
@@ -91,6 +91,7 @@ Public Class ctrPiastrellaCAM
                 Case STATO_VERIFICA.NonVerificato
                     picStato.Image = My.Resources.Resources.punto_rosso_24
                     Note = "Verifica non superata"
+                    picAnalisi.Visible = True
             End Select
         End Set
     End Property

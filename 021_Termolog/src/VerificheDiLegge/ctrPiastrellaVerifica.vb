@@ -64,8 +64,8 @@ Public Class ctrPiastrellaVerifica
         End Get
         Set(ByVal Value As clBonusFiscali.STATO_VERIFICA)
             stato = Value
-            ' The analysis icon is hidden before the status is applied, so every status change,
-            ' including a failed check, leaves it hidden.
+            ' The analysis icon is hidden before the status is applied and shown again only for a
+            ' failed check.
             picAnalisi.Visible = False
             ' Values not listed here keep the previous image and note.
             Select Case stato
@@ -78,6 +78,7 @@ Public Class ctrPiastrellaVerifica
                 Case clBonusFiscali.STATO_VERIFICA.NonVerificato
                     picStato.Image = My.Resources.Resources.punto_rosso_24
                     Note = "Verifica non superata"
+                    picAnalisi.Visible = True
             End Select
         End Set
     End Property
