@@ -33,6 +33,7 @@ Partial Public Class ctrRisultatiDetrazioni
         ' Suggests "Verifiche <name>.xls" in the same folder as the current project file, e.g.
         ' "Verifiche Casa.xls" for project "Casa".
         Dim nomeIniziale = IO.Path.Combine(IO.Path.GetDirectoryName(Strumenti.Programma.PathRelXCorrente), "Verifiche " & IO.Path.GetFileNameWithoutExtension(Strumenti.Programma.PathRelXCorrente) & ".xls")
+        Dim esportato As Boolean = False
         Using sfd As New SaveFileDialog
             sfd.Filter = My.Resources.File_Excel_compatibile_xls_xls
             sfd.FileName = nomeIniziale
@@ -45,10 +46,12 @@ Partial Public Class ctrRisultatiDetrazioni
                     status.StatoVisibile = True
                     status.AnnullaAbilitato = False
                     status.Show(Me)
+                    Err.Clear()
                     EsportazioneCompleta(sfd.FileName, status)
+                    esportato = (Err.Number = 0)
                 End Using
-                ' Offers to open the file only if one is on disk after the export.
-                If File.Exists(sfd.FileName) Then
+                ' Offers to open the file only if the save raised no error and one is on disk.
+                If esportato AndAlso File.Exists(sfd.FileName) Then
                     If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                         Process.Start(sfd.FileName)
                     End If
@@ -111,12 +114,17 @@ Partial Public Class ctrRisultatiDetrazioni
         Next
 
         worksheet = Nothing
+        Err.Clear()
         workbook.SaveAs(fileName)
+        Dim erroreSalvataggio As Exception = If(Err.Number <> 0, Err.GetException(), Nothing)
         workbook.Close()
         workbook = Nothing
 
         engine.Dispose()
         excelApp = Nothing
+
+        On Error GoTo 0
+        If erroreSalvataggio IsNot Nothing Then Throw erroreSalvataggio
     End Sub
 
     Public Sub Stampa()

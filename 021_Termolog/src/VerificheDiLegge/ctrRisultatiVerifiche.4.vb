@@ -478,6 +478,7 @@ Partial Public Class ctrRisultatiVerifiche
         ' Suggests a file next to the current project. A project file named "Casa" gives
         ' "Verifiche Casa.xls" in that file's folder.
         Dim fName As String = Path.Combine(Path.GetDirectoryName(Programma.PathRelXCorrente), $"Verifiche {Path.GetFileNameWithoutExtension(Programma.PathRelXCorrente)}.xls")
+        Dim esportato As Boolean = False
         Using ofd As New SaveFileDialog
             ofd.Filter = My.Resources.File_Excel_compatibile_xls_xls
             ofd.FileName = fName
@@ -495,12 +496,14 @@ Partial Public Class ctrRisultatiVerifiche
                     ' The full export cannot be cancelled once it has started.
                     status.AnnullaAbilitato = False
                     status.Show(Me)
+                    Err.Clear()
                     Me.EsportazioneCompleta(ofd.FileName, status)
+                    esportato = (Err.Number = 0)
                 End Using
 
-                ' The question is asked only if the file exists after the export, so no prompt
-                ' appears when nothing was written.
-                If IO.File.Exists(ofd.FileName) Then
+                ' The question is asked only if the save raised no error and the file exists, so
+                ' no prompt appears when nothing was written.
+                If esportato AndAlso IO.File.Exists(ofd.FileName) Then
                     If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                         ' Opens the file with whatever program the shell associates with .xls.
                         System.Diagnostics.Process.Start(ofd.FileName)

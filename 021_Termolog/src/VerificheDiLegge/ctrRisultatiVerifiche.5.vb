@@ -85,11 +85,16 @@ Partial Public Class ctrRisultatiVerifiche
         Next i
 
         worksheet = Nothing
+        Err.Clear()
         workbook.SaveAs(fileName)
+        Dim erroreSalvataggio As Exception = If(Err.Number <> 0, Err.GetException(), Nothing)
         workbook.Close()
         workbook = Nothing
         oExcel.Dispose()
         application = Nothing
+
+        On Error GoTo 0
+        If erroreSalvataggio IsNot Nothing Then Throw erroreSalvataggio
 
 
     End Sub

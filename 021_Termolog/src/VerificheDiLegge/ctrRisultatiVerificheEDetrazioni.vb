@@ -981,6 +981,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
         ' example, project file Casa in folder D gives D\Verifiche Casa.xls.
         Dim NomeFile As String = String.Concat("Verifiche ", Path.GetFileNameWithoutExtension(Programma.PathRelXCorrente), ".xls")
         NomeFile = Path.Combine(Path.GetDirectoryName(Programma.PathRelXCorrente), NomeFile)
+        Dim esportato As Boolean = False
         Using sfd As New SaveFileDialog
             sfd.Filter = My.Resources.File_Excel_compatibile_xls_xls
             sfd.FileName = NomeFile
@@ -995,11 +996,13 @@ Public Class ctrRisultatiVerificheEDetrazioni
                     statoSalvataggio.StatoVisibile = True
                     statoSalvataggio.AnnullaAbilitato = False
                     statoSalvataggio.Show(Me)
+                    Err.Clear()
                     EsportazioneCompleta(sfd.FileName, statoSalvataggio)
+                    esportato = (Err.Number = 0)
                 End Using
-                ' Errors in the export are ignored, so the prompt is shown only if a file is found
-                ' at the chosen path.
-                If File.Exists(sfd.FileName) Then
+                ' The prompt is shown only if the save raised no error and a file is found at the
+                ' chosen path.
+                If esportato AndAlso File.Exists(sfd.FileName) Then
                     If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                         Process.Start(sfd.FileName)
                     End If
@@ -1013,6 +1016,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
         ' The workbook gets one sheet per shown tile. Tiles that are not calculated or not enabled
         ' write nothing, and their sheets stay empty at the end of the workbook.
         Dim numFogli As Integer = NumVerifiche()
+        Dim erroreSalvataggio As Exception = Nothing
         If status IsNot Nothing Then status.Maximum = numFogli
         'crea un oggetto ExcelEngine e crea una versione di Excel specifica
         Dim motoreExcel As New ExcelEngine
@@ -1074,12 +1078,17 @@ Public Class ctrRisultatiVerificheEDetrazioni
 
             sheet = Nothing
             'salva il nuovo file
+            Err.Clear()
             workBook.SaveAs(fileName)
+            erroreSalvataggio = If(Err.Number <> 0, Err.GetException(), Nothing)
             workBook.Close()
             workBook = Nothing
         End With
         ' Releases the Excel engine after the workbook is saved and closed.
         motoreExcel.Dispose()
+
+        On Error GoTo 0
+        If erroreSalvataggio IsNot Nothing Then Throw erroreSalvataggio
     End Sub
 #End Region
 
