@@ -125,7 +125,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
     End Property
 
     ''' <summary>
-    ''' Any state other than NonVerificato counts as calculated, ND included.
+    ''' Any state other than ND counts as calculated, NonVerificato included.
     ''' </summary>
     Private ReadOnly Property VerificaDetrazioniCalcolata(verifica As clBonusFiscali.VERIFICHE_DETRAZIONE) As Boolean
         Get
@@ -133,7 +133,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
 
             For Each ver In ListaDetrazioni.Values
                 If ver.VerificaDetrazione = verifica Then
-                    Return (ver.Verifica <> clBonusFiscali.STATO_VERIFICA.NonVerificato)
+                    Return (ver.Verifica <> clBonusFiscali.STATO_VERIFICA.ND)
                 End If
             Next
 
@@ -147,7 +147,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
 
             For Each ver In ListaVerifiche.Values
                 If ver.VerificaDetrazione = verifica Then
-                    Return (ver.Verifica <> clBonusFiscali.STATO_VERIFICA.NonVerificato)
+                    Return (ver.Verifica <> clBonusFiscali.STATO_VERIFICA.ND)
                 End If
             Next
 
