@@ -215,7 +215,7 @@ Namespace VerificheDiLegge
                     Case clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.ASoleEst
                         pathImmagine = "000194_verifica_asolest"
                     Case clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Ep, clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Ep_GL
-                        pathImmagine = "000195_verifica_indici "
+                        pathImmagine = "000195_verifica_indici"
                     Case clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Eta
                         pathImmagine = "000196_verifica_efficienze"
                     Case clCompilaVerificheDiLegge.E_TABELLE_VERIFICHE.Piemonte
@@ -565,7 +565,9 @@ Namespace VerificheDiLegge
                         c.RendimentoImpianto.Add(key, IstanzaVerifiche90.Item(key).RendimentoImpianto)
                     Else
                         If IstanzaVerifiche90.Item(key).RendimentoImpiantoUI IsNot Nothing Then
-                            c.RendimentoImpianto = IstanzaVerifiche90.Item(key).RendimentoImpiantoUI.ToDictionary(Function(x) x.Tag, Function(v) v)
+                            For Each ui In IstanzaVerifiche90.Item(key).RendimentoImpiantoUI
+                                c.RendimentoImpianto.Add(ui.Tag, ui)
+                            Next
                         End If
                     End If
                 Next
