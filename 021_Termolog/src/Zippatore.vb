@@ -306,7 +306,7 @@ Public Class Zippatore
 			sw.Stop()
 			' Runs on every outcome, including the early False returns; 2048 bytes logs as 2.00
 			' KB.
-			log.WriteMessage($"ZIP [{folderDaComprimere}] {My.Computer.FileSystem.GetFileInfo(fileZip).Length / 1024:N2} KB, {sw.Elapsed.TotalMilliseconds:N0} ms", Diagnostics.TraceEventType.Information)
+			log.WriteMessage($"ZIP [{folderDaComprimere}] {If(IO.File.Exists(fileZip), My.Computer.FileSystem.GetFileInfo(fileZip).Length, 0L) / 1024:N2} KB, {sw.Elapsed.TotalMilliseconds:N0} ms", Diagnostics.TraceEventType.Information)
 		End Try
 	End Function
 
@@ -583,6 +583,9 @@ Public Class Zippatore
 			End Using
 
 			If CancellationToken.IsCancellationRequested Then Return
+
+			' Risultati removes the chart PNGs it extracted, so the conversion starts only after it.
+			Wait(E_ZIP.Risultati)
 
 			' Each pass picks one of four chart names; each match is saved as PNG beside the BMP,
 			' and the BMP is then deleted.
