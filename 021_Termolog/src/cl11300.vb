@@ -699,6 +699,11 @@ Public Class cl11300
 
             Dim Accumulo As cl_Accumulo = Edificio.Accumuli.Find(SolareTermico.GUID_ACCUMULO)
 
+            If Accumulo Is Nothing Then
+                istanzaSolareTermico.cmbTipoDiSistema = 1
+                Exit Sub
+            End If
+
             If Accumulo.boolPresenteBackup_2013 Then
                 istanzaSolareTermico.Acc_cmbConfigurazioneImpianto = 1
             Else
