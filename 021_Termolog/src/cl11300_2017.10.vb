@@ -134,7 +134,7 @@ Partial Public Class cl11300_2017
                                         fi_ij_EccedimppatoH = True
                                         RamX.outDISCarichi_2013.Fc_ue(mm) = 1
                                     Else
-                                        RamX.outDISCarichi_2013.Fc_ue(mm) = outZR.Fi_i_j_av(mm) / RamX.PotenzaEmissione(Edificio, progettoCorrente, True)
+                                        RamX.outDISCarichi_2013.Fc_ue(mm) = RamX.outDISCarichi_2013.Fi_i_j_av(mm) / RamX.PotenzaEmissione(Edificio, progettoCorrente, True)
                                     End If
                                 End If
                                 sSWHxPriorita.Append("Fc_ue: ")
