@@ -456,7 +456,9 @@ Partial Public Class cl11300_2017
                     ' For a distribution duct, the effective flows of every active branch of this
                     ' system in each listed zone are summed. The effective-flow routine must
                     ' therefore run earlier.
+                    ColleZR = Nothing
                     ColleZR = Me.ZoneRiscaldate.Find(ID_ZR).Get_Ramificazioni_H_Attive_Di_Un_SI_H(SI_H.GUID, StatoIMPIANTO_H)
+                    If ColleZR Is Nothing Then Continue For
 
                     For Each ram_h In ColleZR
 
