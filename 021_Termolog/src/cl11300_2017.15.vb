@@ -233,7 +233,7 @@ Partial Public Class cl11300_2017
                     SB.AppendLine(SIH.outDISAria.FV_pr(m))
 
                     'ora calcolo Qaux_d_pr
-                    SIH.outDISAria.Qaux_d_pr(m) = SIH.DistribuzioneIdronica.PA_SistemaDistribuzione * SIH.outDISIdro.FV_pr(m) * SIH.outDURATA.Durata_RISCALDAMENTO(m)
+                    SIH.outDISAria.Qaux_d_pr(m) = SIH.DistribuzioneIdronica.PA_SistemaDistribuzione * SIH.outDISAria.FV_pr(m) * SIH.outDURATA.Durata_RISCALDAMENTO(m)
 
                     'come prodotto per il fattore di proporzione sistema  
                     Dim FattoreDiProporzioneSistema As Double
@@ -452,7 +452,7 @@ Partial Public Class cl11300_2017
                 Else
                     ' DV_UTA_ext takes the supply duct's monthly Teta_in values. These values are
                     ' the upper temperature in the Qh_risc_nd difference.
-                    DV_UTA_ext = TUB_principale_extraAria.OUT.Teta_in
+                    DV_UTA_ext = CType(TUB_principale_extraAria.OUT.Teta_in.Clone(), Double())
                 End If
 
                 For m As Integer = 0 To 11
@@ -523,7 +523,7 @@ Partial Public Class cl11300_2017
                         SB_Postriscaldamento_umidificazione.AppendLine(MonthName(m + 1))
 
                         'calcolo di qhhumel
-                        UTA.OUT_H.Qh_hum_el(m) = (0.7 * Portata_massima_umidificatore_condivisa / 1000) / UTA.Umidificazione_EfficienzaUmidificatore / 100 * SIH.outDURATA.Durata_RISCALDAMENTO(m)
+                        UTA.OUT_H.Qh_hum_el(m) = (0.7 * Portata_massima_umidificatore_condivisa / 1000) / (UTA.Umidificazione_EfficienzaUmidificatore / 100) * SIH.outDURATA.Durata_RISCALDAMENTO(m)
 
                         SB_Postriscaldamento_umidificazione.Append("Qh_hum_el: ")
                         SB_Postriscaldamento_umidificazione.AppendLine(UTA.OUT_H.Qh_hum_el(m))
@@ -603,7 +603,7 @@ Partial Public Class cl11300_2017
                 'indico l'indice della colonna da leggere: da 6 a 7
                 y2 = Redimento(0)
 
-            Case P_imm < 1 AndAlso P_ext <> P_imm
+            Case P_imm < 1 AndAlso P_ext <> P_imm AndAlso P_ext <> 1.0#
 
                 'P_imm <  1 AndAlso P_ext <> P_imm
                 'indico l'indice della colonna da leggere: da 3 a 4
