@@ -427,7 +427,11 @@ Partial Public Class cl11300_2017
             risultato = volumeNetto_Zona_totale / calcolaFattoreDiProporzioneSistema
         Else
             '(Volumi[i]/Volume-netto-zona)*(Volume-netto-locale/volume_netto_tot-locali)
-            risultato = (volumeNetto_Locale_totale / volumeNetto_Zona) * (volumeNetto_Zona_totale / calcolaFattoreDiProporzioneSistema)
+            If volumeNetto_Zona = 0 Then
+                risultato = 0
+            Else
+                risultato = (volumeNetto_Locale_totale / volumeNetto_Zona) * (volumeNetto_Zona_totale / calcolaFattoreDiProporzioneSistema)
+            End If
         End If
 
         Return risultato
