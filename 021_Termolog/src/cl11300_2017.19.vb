@@ -200,8 +200,7 @@ Partial Public Class cl11300_2017
                     '      'ora passo a fare la parte relativa AL RISCALDAMENTO
 
                     '      'Ora calcolo il valore di f_boll con un accumulo HW e ora invece mi basta sfruttare il volume H
-                    f_boll = IT.out_Qd_in(index) / _
-                             (IT.out_Qd_in(index) + (IA.outDIS.Qd_W_in(index) + IA.outACC.Ql_W_s(index)))
+                    f_boll = 1 - f_boll
 
                     strBuilderLog.Append("f_boll")
                     strBuilderLog.AppendLine(f_boll)
