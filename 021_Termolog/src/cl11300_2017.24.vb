@@ -180,7 +180,7 @@ Partial Public Class cl11300_2017
                     If progettoCorrente.MeseRaffrescato(i_mese) Then
                         sbElettricoMandata.Append("Mese:")
                         sbElettricoMandata.AppendLine(MonthName(i_mese + 1))
-                        uta.OUT_C.Qve_el_Mandata(i_mese) = uta.VentilatoreRipresa_AssEle * (uta.VentilatoreRipresa_PercPotenzaEffettiva / 100#) * item.outDURATA.Durata_RAFFRESCAMENTO(i_mese)                        '[W]
+                        uta.OUT_C.Qve_el_Mandata(i_mese) = uta.VentilatoreMandata_AssEle * (uta.VentilatoreMandata_PercPotenzaEffettiva / 100#) * item.outDURATA.Durata_RAFFRESCAMENTO(i_mese)                        '[W]
                         sbElettricoMandata.Append("Qve_el_Mandata: ")
                         sbElettricoMandata.AppendLine(uta.OUT_C.Qve_el_Mandata(i_mese))
                         sbElettricoMandata.AppendLine(String.Empty)
