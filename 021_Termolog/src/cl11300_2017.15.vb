@@ -216,7 +216,7 @@ Partial Public Class cl11300_2017
                     SB.AppendLine(MonthName(m + 1))
 
                     'ora calcolo FC_aux_d_pr
-                    SIH.outDISAria.FC_aux_d_pr(m) = SIH.outDISAria.Qd_in(m) / SIH.outDURATA.Durata_RISCALDAMENTO(m) / SIH.outFI.Fi_des
+                    SIH.outDISAria.FC_aux_d_pr(m) = If(SIH.outFI.Fi_des > 0, SIH.outDISAria.Qd_in(m) / SIH.outDURATA.Durata_RISCALDAMENTO(m) / SIH.outFI.Fi_des, 0)
                     SB.Append("FC_aux_d_pr: ")
                     SB.AppendLine(SIH.outDISAria.FC_aux_d_pr(m))
 

@@ -35,7 +35,7 @@ Partial Public Class cl11300_2017
 
                         ' This is the load factor. Example: Qd_out 3600, duration 720 and Fi_des
                         ' 10 give 0.5.
-                        si.outDISIdro.FC_aux_d_Tab(t) = si.outDISIdro.Qd_out(t) / si.outDURATA.Durata_RISCALDAMENTO(t) / si.outFI.Fi_des
+                        si.outDISIdro.FC_aux_d_Tab(t) = If(si.outFI.Fi_des > 0, si.outDISIdro.Qd_out(t) / si.outDURATA.Durata_RISCALDAMENTO(t) / si.outFI.Fi_des, 0)
 
                         sb.Append("FC_aux_d Tabellare: ") : sb.AppendLine(si.outDISIdro.FC_aux_d_Tab(t))
 
@@ -202,7 +202,7 @@ Partial Public Class cl11300_2017
                         sb_ele.Append("Mese: ") : sb_ele.AppendLine(MonthName(t + 1))
 
                         ' Unlike the tabular path, this uses the input demand Qd_in, not Qd_out.
-                        si.outDISIdro.FC_aux_d_pr(t) = si.outDISIdro.Qd_in(t) / si.outDURATA.Durata_RISCALDAMENTO(t) / si.outFI.Fi_des
+                        si.outDISIdro.FC_aux_d_pr(t) = If(si.outFI.Fi_des > 0, si.outDISIdro.Qd_in(t) / si.outDURATA.Durata_RISCALDAMENTO(t) / si.outFI.Fi_des, 0)
 
                         sb_ele.Append("FC_aux_d_pr: ") : sb_ele.AppendLine(si.outDISIdro.FC_aux_d_pr(t))
 

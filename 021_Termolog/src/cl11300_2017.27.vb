@@ -230,10 +230,15 @@ Partial Public Class cl11300_2017 : Inherits cl11300
                     ' MeseRaffrescato, which keeps the divisions below off a zero duration.
                     If SisI.outDURATA.Durata_RAFFRESCAMENTO(MESE) > 0 Then
                         If AbilitaTXT Then swrScrivi.WriteLine("Mese: " & MonthName(MESE + 1))
-                        ' The Durata > 0 check above guards only the first division. Fi_des comes
+                        ' The Durata > 0 check above guards the first division and the Fi_des check
+                        ' below guards the second. Fi_des comes
                         ' from the Fides routine, which must run first. Example: Qd_out 3600,
                         ' duration 720, Fi_des 10 give 3600 / 720 / 10 = 0.5.
-                        SisI.outDISIdro.FC_aux_d_Tab(MESE) = SisI.outDISIdro.Qd_out(MESE) / SisI.outDURATA.Durata_RAFFRESCAMENTO(MESE) / SisI.outFI.Fi_des 'RELAZIONE (138e): NO PIU VALIDO. 
+                        If SisI.outFI.Fi_des > 0 Then
+                            SisI.outDISIdro.FC_aux_d_Tab(MESE) = SisI.outDISIdro.Qd_out(MESE) / SisI.outDURATA.Durata_RAFFRESCAMENTO(MESE) / SisI.outFI.Fi_des 'RELAZIONE (138e): NO PIU VALIDO. 
+                        Else
+                            SisI.outDISIdro.FC_aux_d_Tab(MESE) = 0
+                        End If
                         If AbilitaTXT Then swrScrivi.WriteLine("FC_aux_d Tabellare: " & SisI.outDISIdro.FC_aux_d_Tab(MESE))
                         ' Any value other than 0 or 1 leaves FV_Tab for this month as it was
                         ' before.

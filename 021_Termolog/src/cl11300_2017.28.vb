@@ -104,7 +104,7 @@ Partial Public Class cl11300_2017
 
                         ' Load factor, as demand per hour of cooling over design power. For
                         ' example, 3600 / 360 h / 20 = 0.5.
-                        cSistema_Impiantistico.outDISIdro.FC_aux_d_pr(mese) = cSistema_Impiantistico.outDISIdro.Qd_out(mese) / cSistema_Impiantistico.outDURATA.Durata_RAFFRESCAMENTO(mese) / cSistema_Impiantistico.outFI.Fi_des
+                        cSistema_Impiantistico.outDISIdro.FC_aux_d_pr(mese) = If(cSistema_Impiantistico.outFI.Fi_des > 0, cSistema_Impiantistico.outDISIdro.Qd_out(mese) / cSistema_Impiantistico.outDURATA.Durata_RAFFRESCAMENTO(mese) / cSistema_Impiantistico.outFI.Fi_des, 0)
                         If AbilitaTXT Then swrScrivi.WriteLine("FC_aux_d_pr: " & cSistema_Impiantistico.outDISIdro.FC_aux_d_pr(mese))
 
                         ' Constant speed always uses 1. Variable speed follows the load factor.
