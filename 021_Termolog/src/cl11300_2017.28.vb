@@ -239,9 +239,9 @@ Partial Public Class cl11300_2017
                     If AbilitaTXT Then swrScrivi.WriteLine("Mese:" & MonthName(mese + 1))
 
                     ' Runs for all twelve months, and a month with zero cooling duration gives
-                    ' zero loss. For example, 2 * (7 - 25) * 100 = -3600, so the result is
-                    ' negative whenever Teta_s is below Teta_a.
-                    cAccumulo.outC.Ql_s(mese) = cAccumulo.Kboll * (cAccumulo.Teta_s - cAccumulo.outTETA.Teta_a(mese)) * cSistema_Impiantistico_C.outDURATA.Durata_RAFFRESCAMENTO(mese)
+                    ' zero loss. For example, 2 * (25 - 7) * 100 = 3600, so the result is
+                    ' positive whenever Teta_s is below Teta_a.
+                    cAccumulo.outC.Ql_s(mese) = cAccumulo.Kboll * (cAccumulo.outTETA.Teta_a(mese) - cAccumulo.Teta_s) * cSistema_Impiantistico_C.outDURATA.Durata_RAFFRESCAMENTO(mese)
                     If AbilitaTXT Then swrScrivi.WriteLine("Ql_s di questo accumulo:" & cAccumulo.outC.Ql_s(mese))
                     If AbilitaTXT Then swrScrivi.WriteLine("")
 
