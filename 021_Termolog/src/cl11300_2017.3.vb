@@ -382,18 +382,16 @@ Partial Public Class cl11300_2017
             ' Negative irradiation in any month is reported once.
             For mese As Integer = 0 To 11
 
-                If progettoCorrente.Comune_Irradiazione_Diretta_H_CALCOLO(mese) < 0 Then presentanovaloriNaturaliNegativi = True
-                If progettoCorrente.Comune_Irradiazione_Diffusa_H_CALCOLO(mese) < 0 Then presentanovaloriNaturaliNegativi = True
-                If presentanovaloriNaturaliNegativi Then
+                If progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese) <> 0 Then presentanovaloritemperatureNull = False
+                If Not presentanovaloriNaturaliNegativi AndAlso (progettoCorrente.Comune_Irradiazione_Diretta_H_CALCOLO(mese) < 0 OrElse progettoCorrente.Comune_Irradiazione_Diffusa_H_CALCOLO(mese) < 0) Then
+                    presentanovaloriNaturaliNegativi = True
                     oErr = New clErrore(My.Resources.I_dati_delle_irradizione_solar & progettoCorrente.Comune & My.Resources._presentano_alcuni_valori_nega, "Dati generali", True)
                     oErr.Categoria = clErrore.E_CATEGORIA.DATI_CLIMATICI
                     pListaErrori_DatiGenerali.Add(oErr)
 
-                    ' Leaving the loop here also ends the temperature scan, so months after this
-                    ' one are never tested for a non-zero temperature.
-                    Exit For
+                    ' The loop goes on so that every month is still tested for a non-zero
+                    ' temperature.
                 End If
-                If progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese) <> 0 Then presentanovaloritemperatureNull = False
 
             Next
             ' Raised only when no scanned month has a non-zero temperature, with the flag cleared.
