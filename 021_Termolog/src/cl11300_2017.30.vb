@@ -166,6 +166,17 @@ Partial Public Class cl11300_2017
 
         Dim Solare As clSolare = SolariTerm_Dict(SolareTermico.GUID)
 
+        If Solare Is Nothing OrElse _
+            (SolareTermico.boolServoH = True AndAlso SI_H Is Nothing) OrElse _
+            (SolareTermico.boolServoW = True AndAlso SI_W Is Nothing) Then
+            Dim problDati As New clErrore
+            problDati.Descrizione = "Solare termico " & SolareTermico.Nome & ": sistema impiantistico o dati solari non trovati"
+            problDati.Grave = True
+            problDati.ErroreDiCalcolo = True
+            Me.gestioneProblematiche.Add(problDati)
+            Exit Sub
+        End If
+
         sbstr.AppendLine("Solare Termico: kWh - Epix: MJ")
         sbstr.AppendLine(String.Empty)
 
