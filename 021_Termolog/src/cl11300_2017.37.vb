@@ -317,12 +317,14 @@ Partial Public Class cl11300_2017
             ' For example, fem 0.2 with factors 1.05 + 0.05 = 1.1 and 1100 kWh of primary energy
             ' gives 0.2 / 1.1 * 1100 = 200, the same as 0.2 * 1000 delivered. If both factors are
             ' zero, Double division gives Infinity or NaN, not an error.
+            If iCombustibili.ContainsKey(gen_XML.Combustibile) Then
             fem /= clCombustibile.FattoreConversione_per_Categoria(progettoCorrente, iCombustibili(gen_XML.Combustibile).Categoria, False) +
                    clCombustibile.FattoreConversione_per_Categoria(progettoCorrente, iCombustibili(gen_XML.Combustibile).Categoria, True)
 
             ' Dividing by 3.6 turns the seasonal MJ values into kWh, so 3600 MJ counts as 1000
             ' kWh.
             outGeneratore.CO2 = fem * ((outGeneratore.Qgn_in_Primario_Stagionale_nren + outGeneratore.Qgn_in_Primario_Stagionale_ren) / 3.6)
+            End If
             sb.Append("Qgn_in_Primario_Stagionale_ren [MJ]: ") : sb.AppendLine(outGeneratore.Qgn_in_Primario_Stagionale_ren)
             sb.Append("CO2: ") : sb.AppendLine(outGeneratore.CO2)
             sb.AppendLine(String.Empty)
