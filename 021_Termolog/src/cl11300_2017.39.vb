@@ -294,22 +294,23 @@ Partial Public Class cl11300_2017
                         '***4.5 Si calcola l’energia elettrica impiegata dal generatore elettrico per alimentare le pompe di calore
                         Dim CT As Archivi.cl_CentraleTermica = Me.CentraliTermiche.Find_By_GUID_SI_H(SI_H.GUID, "")
                         If CT IsNot Nothing Then
-                            ' This write is stored on the plant itself. Later units sharing this
-                            ' plant also read zero for this month.
-                            If HaImpiantoElettrico Then CT.outH.Qel_GeneratoreElettrico(mese) = 0
+                            ' The zero applies to this unit only. The value stored on the plant is
+                            ' left as it is for later units sharing this plant.
+                            Dim Qel_GeneratoreElettrico_CT As Double = CT.outH.Qel_GeneratoreElettrico(mese)
+                            If HaImpiantoElettrico Then Qel_GeneratoreElettrico_CT = 0
                             ' Generation share = (Qel - Qel_GeneratoreElettrico) * share. With Qel
                             ' 1000, electric part 300 and share 0.2, generation is 140 and
                             ' electric-only is 60. With the flag set, they are 200 and 0.
-                            Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Solo_Generazione += (CT.outH.Qel(mese) - CT.outH.Qel_GeneratoreElettrico(mese)) * outputSI.percentuale_el(mese)
-                            Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Solo_Elettrico += CT.outH.Qel_GeneratoreElettrico(mese) * outputSI.percentuale_el(mese)
+                            Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Solo_Generazione += (CT.outH.Qel(mese) - Qel_GeneratoreElettrico_CT) * outputSI.percentuale_el(mese)
+                            Qel_AlLordo_Phv_tutte_le_zone_riscaldate_Solo_Elettrico += Qel_GeneratoreElettrico_CT * outputSI.percentuale_el(mese)
                             strb.Append("Elettrico da Centrale termica: ")
                             strb.AppendLine(CT.Nome)
                             strb.Append("- Qel CT: ")
                             strb.AppendLine(CT.outH.Qel(mese))
                             strb.Append("- Qel solo elettrico CT: ")
-                            strb.AppendLine(CT.outH.Qel_GeneratoreElettrico(mese))
+                            strb.AppendLine(Qel_GeneratoreElettrico_CT)
                             strb.Append("- Qel spettante alla UI: ")
-                            strb.AppendLine((CT.outH.Qel(mese) - CT.outH.Qel_GeneratoreElettrico(mese)) * outputSI.percentuale_el(mese))
+                            strb.AppendLine((CT.outH.Qel(mese) - Qel_GeneratoreElettrico_CT) * outputSI.percentuale_el(mese))
                         Else
                             strb.Append("Elettrico da Centrale termica: nessuna centrale connessa a ")
                             strb.AppendLine(SI_H.Codice)

@@ -152,27 +152,28 @@ Partial Public Class cl11300_2017
 					If ct IsNot Nothing Then
 						' se solo elettrico allora conta solo la parte elettrica, per ora annullo l'energia termica del BDC elettrico
 						' in futuro valutare se mettere come aggiuntivo energia termica
+						' For an electric-generator unit, the whole plant Qel goes to
+						' QAux_Tot_W_da_BDC and the electric-only share becomes zero. The zero
+						' applies to this unit only: the value stored on the shared plant output
+						' is left as it is for later units and later readers.
+						Dim Qel_GeneratoreElettrico_CT As Double = ct.outW.Qel_GeneratoreElettrico(m)
 						If BDC_Elettrica Then
-							' For an electric-generator unit, the whole plant Qel goes to
-							' QAux_Tot_W_da_BDC and the electric-only share becomes zero. The zero
-							' is stored on the shared plant output, so later units and any later
-							' reader of this plant also see it, whatever their own flag is.
-							ct.outW.Qel_GeneratoreElettrico(m) = 0
+							Qel_GeneratoreElettrico_CT = 0
 						End If
 
 						' Example: Qel 100, generator part 40, share 0.25 gives 15 here and 10 on
 						' the next line. After the zeroing above it gives 25 and 0.
-						QAux_Tot_W_da_BDC += (ct.outW.Qel(m) - ct.outW.Qel_GeneratoreElettrico(m)) * sysW.percentuale_el(m)
-						QAux_Tot_W_da_BDC_solo_totale_elettrico += (ct.outW.Qel_GeneratoreElettrico(m) * sysW.percentuale_el(m))
+						QAux_Tot_W_da_BDC += (ct.outW.Qel(m) - Qel_GeneratoreElettrico_CT) * sysW.percentuale_el(m)
+						QAux_Tot_W_da_BDC_solo_totale_elettrico += (Qel_GeneratoreElettrico_CT * sysW.percentuale_el(m))
 
 						sb.Append("Elettrico da Centrale termica: ")
 						sb.AppendLine(ct.Nome)
 						sb.Append("- Qel CT: ")
 						sb.AppendLine(CStr(ct.outW.Qel(m)))
 						sb.Append("- Qel solo elettrico CT: ")
-						sb.AppendLine(CStr(ct.outW.Qel_GeneratoreElettrico(m)))
+						sb.AppendLine(CStr(Qel_GeneratoreElettrico_CT))
 						sb.Append("- Qel spettante alla UI: ")
-						sb.AppendLine(CStr((ct.outW.Qel(m) - ct.outW.Qel_GeneratoreElettrico(m)) * sysW.percentuale_el(m)))
+						sb.AppendLine(CStr((ct.outW.Qel(m) - Qel_GeneratoreElettrico_CT) * sysW.percentuale_el(m)))
 					End If
 
 					sb.AppendLine(String.Empty)
