@@ -249,7 +249,7 @@ Partial Public Class cl11300_2017
             .SubClassificazione = UI.function_SubClassificazione(progettoCorrente)
 
             risultato.Append("Classificazione: ")
-            risultato.AppendLine(Termolog.Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(progettoCorrente.Classificazione))
+            risultato.AppendLine(Termolog.Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(.Classificazione))
 
             risultato.Append(Epix5_Certificazione_Sommatoria_ZoneRiscaldate(UI.out_Certificazione_2013, UI.GUID))
 
@@ -402,6 +402,14 @@ Partial Public Class cl11300_2017
                 risultato.AppendLine(.Qp_V_nren)
                 risultato.Append("Qp_V_ren: ")
                 risultato.AppendLine(.Qp_V_ren)
+            End If
+
+            If Not (progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013) _
+                AndAlso Not (.E_Residenziale(progettoCorrente)) Then
+                risultato.Append("Qp_T_nren: ")
+                risultato.AppendLine(.Qp_T_nren)
+                risultato.Append("Qp_T_ren: ")
+                risultato.AppendLine(.Qp_T_ren)
             End If
         End With
 

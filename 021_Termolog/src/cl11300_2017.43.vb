@@ -28,7 +28,7 @@ Partial Public Class cl11300_2017
             .SubClassificazione = UI.function_SubClassificazione(progettoCorrente)
 
             OutMessage.Append("Classificazione: ")
-            OutMessage.AppendLine(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(progettoCorrente.Classificazione))
+            OutMessage.AppendLine(Archivi.clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(.Classificazione))
 
             OutMessage.Append(Epix5_Certificazione_Sommatoria_ZoneRiscaldate(UI.out_Certificazione_2013, UI.GUID))
 
@@ -189,6 +189,15 @@ Partial Public Class cl11300_2017
 
                 OutMessage.Append("Qp_V_ren: ")
                 OutMessage.AppendLine(.Qp_V_ren)
+            End If
+
+            If Not progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 AndAlso Not .E_Residenziale(progettoCorrente) Then
+
+                OutMessage.Append("Qp_T_nren: ")
+                OutMessage.AppendLine(.Qp_T_nren)
+
+                OutMessage.Append("Qp_T_ren: ")
+                OutMessage.AppendLine(.Qp_T_ren)
             End If
 
         End With
