@@ -48,9 +48,8 @@ Partial Public Class cl11300_2017
             ' and Qel 36 give 0.5 × 10 = 5.
             .CO2_EnergiaElettrica_L_2014 = FEM_Combustibile_EnergiaElettrica * (UI.out_UnitaCalcoloL_2013.Qel_Primario_Stagionale_nren / 3.6)
             .CO2_EnergiaElettrica_V_2014 = FEM_Combustibile_EnergiaElettrica * (UI.out_UnitaCalcoloV_2013.Qel_Primario_Stagionale_nren / 3.6)
-            ' Transport is read from the building-level result, not from the unit, so every unit
-            ' gets the same value.
-            .CO2_EnergiaElettrica_T_2014 = FEM_Combustibile_EnergiaElettrica * (Edificio.out_UnitaCalcoloT_2013.Qel_Primario_Stagionale_nren / 3.6)
+            ' Transport is read from the unit's own result, like lighting and ventilation.
+            .CO2_EnergiaElettrica_T_2014 = FEM_Combustibile_EnergiaElettrica * (UI.out_UnitaCalcoloT_2013.Qel_Primario_Stagionale_nren / 3.6)
 
             .CO2_Generatori_H_2014 = UI.out_UnitaCalcoloH_2013.CO2_Generatori
             ' Heating and hot water are also divided by fpnren_EnEl_Off. For example, Qel 72,
