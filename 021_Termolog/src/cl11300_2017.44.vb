@@ -95,10 +95,12 @@ Partial Public Class cl11300_2017
                     .Qsol_e_C += zr.outINV.risultatiC.Qsol_e_Stagionale
                     .Qi_C += zr.outINV.risultatiC.Qi_Stagionale
 
-                    ' Adds each zone's ratio Cm / area / 1000, so the total is a sum of per-zone
-                    ' values in kJ/m²K, not an area-weighted mean. For example, 6,000,000 J/K over
-                    ' 400 m² adds 15.
-                    .CM_kJ += zr.outINV.Cm_J_K / zr.outINV.sommaAreaDisperdente_perCM / 1000
+                    ' Keeps CM_kJ as the area-weighted mean of the zones' Cm / area / 1000 in kJ/m²K,
+                    ' i.e. total Cm over total dispersing area. For example, 6,000,000 J/K over
+                    ' 400 m² gives 15.
+                    If .sommaAreaDisperdente_perCM + zr.outINV.sommaAreaDisperdente_perCM > 0 Then
+                        .CM_kJ = (.CM_kJ * .sommaAreaDisperdente_perCM + zr.outINV.Cm_J_K / 1000) / (.sommaAreaDisperdente_perCM + zr.outINV.sommaAreaDisperdente_perCM)
+                    End If
                     .sommaAreaDisperdente_perCM += zr.outINV.sommaAreaDisperdente_perCM
 
                     sb.Append("SNetta: ") : sb.AppendLine(zr.SupUtile)

@@ -218,10 +218,11 @@ Partial Public Class cl11300_2017
                         .Qhw += zonaH.outINV.Qhw_2013
                     End If
 
-                    ' Adds each zone's Cm per m² of area, divided by 1000. It is a plain sum of
-                    ' per-zone ratios, not an area-weighted mean. Example: zones of 200 and 100
-                    ' give 300. A zone with zero area makes the sum NaN or infinite.
-                    .CM_kJ += zonaH.outINV.Cm_J_K / zonaH.outINV.sommaAreaDisperdente_perCM / 1000
+                    ' Keeps CM_kJ as the area-weighted mean of the zones' Cm / area / 1000 in kJ/m²K,
+                    ' i.e. total Cm over total dispersing area.
+                    If .sommaAreaDisperdente_perCM + zonaH.outINV.sommaAreaDisperdente_perCM > 0 Then
+                        .CM_kJ = (.CM_kJ * .sommaAreaDisperdente_perCM + zonaH.outINV.Cm_J_K / 1000) / (.sommaAreaDisperdente_perCM + zonaH.outINV.sommaAreaDisperdente_perCM)
+                    End If
 
                     .sommaAreaDisperdente_perCM += zonaH.outINV.sommaAreaDisperdente_perCM
 
