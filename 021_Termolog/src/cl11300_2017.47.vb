@@ -114,7 +114,7 @@ Partial Public Class cl11300_2017
 
             UI.out_Certificazione_2013.HoImpianto_T = Not Me.progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013
             If Not Me.progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 Then
-                Epix5_T_ValoriFinali(UI.out_Certificazione_2013, "", True)
+                Epix5_T_ValoriFinali(UI.out_Certificazione_2013, UI.Nome, True)
             End If
 
             'se non sono in certif. mi basta quello che ho ottenuto finora per l'involucro
