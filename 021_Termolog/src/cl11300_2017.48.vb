@@ -110,6 +110,7 @@ Partial Public Class cl11300_2017
                 ' The total is divided by 3.6 after summing, so 360 becomes 100.
                 Edificio.out_Certificazione_2013.Q_sol_th = Edificio.out_Certificazione_2013.Q_sol_th / 3.6
                 Edificio.out_Certificazione_2013.Q_sol_ph = 0
+                Edificio.out_Certificazione_2013.Q_sol_eo = 0
                 For UnitaImiador = 0 To Edificio.UnitàImmobiliari.Count - 1 ' totale energia dell'edificio
                     Edificio.out_Certificazione_2013.Q_sol_ph += Edificio.UnitàImmobiliari(UnitaImiador).outPhv_H_2013.Qel_Phv_out_Stagionale
                     Edificio.out_Certificazione_2013.Q_sol_ph += Edificio.UnitàImmobiliari(UnitaImiador).outPhv_W_2013.Qel_Phv_out_Stagionale
