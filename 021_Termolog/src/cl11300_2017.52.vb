@@ -131,12 +131,18 @@ Partial Public Class cl11300_2017
 
 #Region "MULTITHREADING"
 
+    Private ReadOnly lock_out_Certificazione_Thread As New Object
+
     ''' <summary>
     ''' Resets the completion flags and starts the dispersion pass, plus the lighting, transport and
     ''' winter design passes when they apply. Each one aborts its previous thread first.
     ''' </summary>
     Private Sub CreaDizionari_Thread()
         On Error Resume Next
+        If ThreadDisp IsNot Nothing Then
+            ThreadDisp.Abort()
+            ThreadDisp.Join()
+        End If
         Dispersioni_Calcolate_Thread = False
         ' Starting estimate of the time per unit, replaced by the measured average once the first
         ' unit is done.
@@ -192,17 +198,20 @@ Partial Public Class cl11300_2017
 
     End Sub
     ''' <summary>
-    ''' A key counts as readable once another key has been added after it, so a unit's totals are
+    ''' A unit key counts as readable once another key has been added after it, so a unit's totals are
     ''' treated as final as soon as the thread has moved on to the next unit. The key still last in
-    ''' the dictionary is taken as being accumulated. After the whole pass ends, every key is
-    ''' readable.
+    ''' the dictionary is taken as being accumulated. The building key is readable only after the
+    ''' whole pass ends. After the whole pass ends, every key is readable.
     ''' </summary>
     Private Function PossoLeggere_out_Certificazione_Thread(ByVal guid As String) As Boolean
         On Error Resume Next
         'multi-threading_dei_poveri
         If Dispersioni_Calcolate_Thread Then Return True
-        If Not out_Certificazione_Thread.ContainsKey(guid) Then Return False
-        If out_Certificazione_Thread.Last.Key = guid Then Return False
+        If guid = Edificio.GUID Then Return False
+        SyncLock lock_out_Certificazione_Thread
+            If Not out_Certificazione_Thread.ContainsKey(guid) Then Return False
+            If out_Certificazione_Thread.Last.Key = guid Then Return False
+        End SyncLock
         Return True
 
     End Function
@@ -239,7 +248,9 @@ Partial Public Class cl11300_2017
                         If StopThread Then Exit Sub
                         ' Unit entries are created on the first zone of that unit. Later zones of
                         ' the same unit add into the same entry because it is keyed by GUID_UI.
-                        If Not out_Certificazione_Thread.ContainsKey(ZR.GUID_UI) Then out_Certificazione_Thread.Add(ZR.GUID_UI, New clCertificazione_OUTPUT("Thread_" & ZR.GUID_UI, folderTemp, ZR.GUID_UI, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, CosaCalcolo, StoCalcolando_DIAGNOSI_tailoredNormalizzato))
+                        SyncLock lock_out_Certificazione_Thread
+                            If Not out_Certificazione_Thread.ContainsKey(ZR.GUID_UI) Then out_Certificazione_Thread.Add(ZR.GUID_UI, New clCertificazione_OUTPUT("Thread_" & ZR.GUID_UI, folderTemp, ZR.GUID_UI, StoCalcolandoConComuneTORINO, StoCalcolandoConComuneTRENTO, StoCalcolandoScenario_Migliorato, StoCalcolando_DIAGNOSI, GUID_SCENARIO_2013, CosaCalcolo, StoCalcolando_DIAGNOSI_tailoredNormalizzato))
+                        End SyncLock
                         If Not avviso_out_Certificazione_Thread.ContainsKey(ZR.GUID_UI) Then avviso_out_Certificazione_Thread.Add(ZR.GUID_UI, New Text.StringBuilder)
                         'serve per raccogliere delle frasi d'avviso durante il calcolo > visualizzate alla fine
                         errore_material = False
@@ -350,10 +361,10 @@ Partial Public Class cl11300_2017
                                                 out_Certificazione_Thread(ZR.GUID_UI).AreaYie += dis.AreaNetta
                                                 ' errore_material is reset per zone, so at most one
                                                 ' structure name per zone is listed. The check reads
-                                                ' the building-wide sum, where a NaN or infinite
-                                                ' term persists.
+                                                ' the term just added, so only a structure whose own
+                                                ' term is NaN or infinite is listed.
                                                 If Not errore_material Then
-                                                    If Double.IsNaN(out_Certificazione_Thread(Edificio.GUID).Yie) OrElse Double.IsInfinity(out_Certificazione_Thread(Edificio.GUID).Yie) Then
+                                                    If Double.IsNaN(dis.AreaNetta * op.Sfasamento_Y12_Modulo) OrElse Double.IsInfinity(dis.AreaNetta * op.Sfasamento_Y12_Modulo) Then
                                                         errore_material = True
                                                         ' The heading is written only into an empty builder,
                                                         ' so each warning text starts with it once, followed
@@ -382,7 +393,7 @@ Partial Public Class cl11300_2017
                                                 out_Certificazione_Thread(Edificio.GUID).AreaYie += dis.AreaNetta
                                                 out_Certificazione_Thread(ZR.GUID_UI).AreaYie += dis.AreaNetta
                                                 If Not errore_material Then
-                                                    If Double.IsNaN(out_Certificazione_Thread(Edificio.GUID).Yie) OrElse Double.IsInfinity(out_Certificazione_Thread(Edificio.GUID).Yie) Then
+                                                    If Double.IsNaN(dis.AreaNetta * pre.Yie) OrElse Double.IsInfinity(dis.AreaNetta * pre.Yie) Then
                                                         errore_material = True
                                                         If avviso_out_Certificazione_Thread(Edificio.GUID).Length = 0 Then avviso_out_Certificazione_Thread(Edificio.GUID).AppendLine("Attenzione, uno dei materiali delle seguenti strutture ha capacità termica nulla. Il calcolo di Yie non può essere effettuato: correggi.")
                                                         avviso_out_Certificazione_Thread(Edificio.GUID).AppendLine(ControlliStringhe.ElencoPuntato & " " & pre.Nome)
