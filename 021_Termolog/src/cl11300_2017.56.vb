@@ -200,6 +200,7 @@ Partial Public Class cl11300_2017
                 errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.PDC_NO_CONVERGENZA_TCALDA)
                 errore.Grave = False
                 errore.ErroreDiCalcolo = True
+                gestioneProblematiche.Add(errore)
                 errore = Nothing
 
                 PompaCorrente.HoGiaScrittoErroreTemperatureCALDE_RISC = True
@@ -213,6 +214,7 @@ Partial Public Class cl11300_2017
                 errore.Suggerimento = GetSuggerimento_FAQ(E_SUGGERIMENTO.PDC_NO_CONVERGENZA_TCALDA)
                 errore.Grave = False
                 errore.ErroreDiCalcolo = True
+                gestioneProblematiche.Add(errore)
                 errore = Nothing
 
                 PompaCorrente.HoGiaScrittoErroreTemperatureFREDDE_RISC = True
@@ -359,6 +361,7 @@ Partial Public Class cl11300_2017
             Case clDati.E_SINGOLO_SERVIZIO.W
                 gen_Cogeneratori.Q_W_d_in_mese(nMese) = QgnOut_Mese_h
                 gen_Cogeneratori.Q_W_d_in_rimanente(nMese) = gen_Cogeneratori.Q_W_d_in_mese(nMese)
+                gen_Cogeneratori.Q_H_d_in_rimanente(nMese) = 0
             Case clDati.E_SINGOLO_SERVIZIO.C
         End Select
 
@@ -427,8 +430,8 @@ Partial Public Class cl11300_2017
                 gen_Cogeneratori.Calcola_Q_CG_el_out_COGEcorrente()
 
                 ' The storage term subtracted earlier is added back to the H demand handed to
-                ' the unit.
-                gen_Cogeneratori.Calcola_Q_GN_npref_out_COGEcorrente(gen_Cogeneratori.Q_H_d_in_rimanente(nMese) + gen_Cogeneratori.Q_l_CG_s_mese(nMese), gen_Cogeneratori.Q_W_d_in_rimanente(nMese), Q_GN_npref_out_COGE_C_ZERO, Q_GN_npref_out_COGE_H_ZERO)
+                ' the first unit.
+                gen_Cogeneratori.Calcola_Q_GN_npref_out_COGEcorrente(gen_Cogeneratori.Q_H_d_in_rimanente(nMese) + If(i = 0, gen_Cogeneratori.Q_l_CG_s_mese(nMese), 0), gen_Cogeneratori.Q_W_d_in_rimanente(nMese), Q_GN_npref_out_COGE_C_ZERO, Q_GN_npref_out_COGE_H_ZERO)
                 gen_Cogeneratori.Calcola_Q_CG_aux_el_mese_COGEcorrente()
 
             Else
@@ -441,9 +444,9 @@ Partial Public Class cl11300_2017
                 gen_Cogeneratori.CogneratoreCorrente.outQ_CG_aux_el_mese(nMese) = 0
 
                 gen_Cogeneratori.CalcolaModulanti(Q_l_CG_p_out_th_COGEcorrente, Q_GN_npref_out_COGE_H_ZERO, gen_Cogeneratori.CogneratoreCorrente.outQ_CG_aux_el_mese(nMese))
-                ' Residual for the next unit = H remaining + storage term + W remaining −
-                ' thermal output of this unit.
-                gen_Cogeneratori.CogneratoreCorrente.outQ_GN_npref_out(nMese) = gen_Cogeneratori.Q_H_d_in_rimanente(nMese) + gen_Cogeneratori.Q_l_CG_s_mese(nMese) + gen_Cogeneratori.Q_W_d_in_rimanente(nMese) - gen_Cogeneratori.CogneratoreCorrente.outQ_CG_ter_out(nMese)
+                ' Residual for the next unit = H remaining + storage term (first unit only) +
+                ' W remaining − thermal output of this unit.
+                gen_Cogeneratori.CogneratoreCorrente.outQ_GN_npref_out(nMese) = gen_Cogeneratori.Q_H_d_in_rimanente(nMese) + If(i = 0, gen_Cogeneratori.Q_l_CG_s_mese(nMese), 0) + gen_Cogeneratori.Q_W_d_in_rimanente(nMese) - gen_Cogeneratori.CogneratoreCorrente.outQ_CG_ter_out(nMese)
             End If
 
             ' Totals over all units, in kWh, converted to MJ once after the loop.
