@@ -93,7 +93,7 @@ Partial Public Class cl11300_2017
                     ' value.
                     HP.ZR_Qhrmese(nMese, cont) = SistemiImpiantistici_H.Find(CT.GUID_SI_H).outFABB.Qhr(nMese) / 3.6
 
-                    HP.ZR_cmbTipoRegolazione_11300(cont) = ZR.Get_Ramificazioni_H_Attive("STATODIFATTO").Item(0).cmbTipoRegolazione
+                    HP.ZR_cmbTipoRegolazione_11300(cont) = ZR.Get_Ramificazioni_H_Attive(StatoIMPIANTO_H).Item(0).cmbTipoRegolazione
 
                     cont = cont + 1
                 End If
@@ -266,6 +266,7 @@ Partial Public Class cl11300_2017
                 er.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.Temp_pozzo_caldo_di_solito_minore_55_C)
                 er.Grave = False
                 er.ErroreDiCalcolo = True
+                gestioneProblematiche.Add(er)
                 er = Nothing
                 HP.HoGiaScrittoErroreTemperatureCALDE_ACS = True
             End If
@@ -279,6 +280,7 @@ Partial Public Class cl11300_2017
                 er.Suggerimento = clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.Temp_pozzo_caldo_di_solito_minore_55_C)
                 er.Grave = False
                 er.ErroreDiCalcolo = True
+                gestioneProblematiche.Add(er)
                 er = Nothing
                 HP.HoGiaScrittoErroreTemperatureFREDDE_ACS = True
             End If
