@@ -202,6 +202,8 @@ Partial Public Class cl11300_2017
                         Epix5_Generazione_GeneratoreElettrico_SingoloServizio(CT, gen_CALCOLO, gen_XML, nMese, E_SINGOLO_SERVIZIO.H, swrScrivi)
                     Case E_SERVIZIO_Centrale_Termica.W
                         Epix5_Generazione_GeneratoreElettrico_SingoloServizio(CT, gen_CALCOLO, gen_XML, nMese, E_SINGOLO_SERVIZIO.W, swrScrivi)
+                    Case E_SERVIZIO_Centrale_Termica.C
+                        Epix5_Generazione_GeneratoreElettrico_SingoloServizio(CT, gen_CALCOLO, gen_XML, nMese, E_SINGOLO_SERVIZIO.C, swrScrivi)
                     Case E_SERVIZIO_Centrale_Termica.HW
 
                         ' For an HW plant without instantaneous W priority and with an HW
