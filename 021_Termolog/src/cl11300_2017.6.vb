@@ -511,6 +511,8 @@ Partial Public Class cl11300_2017
         'in quanto il canale primario verrà comunque rimosso
 
         On Error Resume Next
+        Dim haFittiziImmissione As Boolean = SI_H.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(True)
+        Dim haFittiziEstrazione As Boolean = SI_H.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(False)
 
         ' Branches are read from StatoIMPIANTO_H, and only those whose system GUID matches this
         ' system are used.
@@ -521,9 +523,10 @@ Partial Public Class cl11300_2017
                     'e che la zona NR sia già inserita in tale tubo. Per aggirare il problema faccio iterare la generazione del canale
                     'se e solo se aggiunta c'è connessione logica a monte
                     If immissione Then
-                        ' Skipped when the system already has a placeholder secondary supply duct,
-                        ' so a duct entered by the designer is not duplicated.
-                        If Not SI_H.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(True) Then
+                        ' Skipped when the system already had a placeholder secondary supply duct
+                        ' before this run, so a duct entered by the designer is not duplicated and
+                        ' every served zone gets its own duct.
+                        If Not haFittiziImmissione Then
                             Dim t_in As New clTubazione_Aria
                             t_in.Appartenenza = clTubazione_Aria.E_APPARTENENZA.NON_DEFINITA
                             t_in.bool_Canale_Di_SI_Principale = False
@@ -560,7 +563,7 @@ Partial Public Class cl11300_2017
                     End If
                     ' Same rule as for supply, applied to extraction, with both conditions
                     ' combined in one test.
-                    If estrazione And Not SI_H.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(False) Then
+                    If estrazione And Not haFittiziEstrazione Then
                         Dim t_out As New clTubazione_Aria
                         t_out.Appartenenza = clTubazione_Aria.E_APPARTENENZA.NON_DEFINITA
                         t_out.bool_Canale_Di_SI_Principale = False

@@ -23,14 +23,16 @@ Partial Public Class cl11300_2017
         ' On Error Resume Next means a failing statement is skipped and execution continues with
         ' the following one, inside the same loops.
         On Error Resume Next
+        Dim haFittiziImmissione As Boolean = SI_C.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(True)
+        Dim haFittiziEstrazione As Boolean = SI_C.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(False)
         For Each ZNR In ZoneRaffrescate
             For Each Ramificazione_C In ZNR.Get_Ramificazioni_C_Attive(StatoIMPIANTO_C)
                 ' Ducts are added only for zones whose active cooling branch belongs to this
                 ' system.
                 If SI_C.GUID = Ramificazione_C.GUID_SI Then
-                    ' The check runs again for every served zone, after any duct added for an
-                    ' earlier zone.
-                    If immissione And Not SI_C.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(True) Then
+                    ' The check uses the placeholders present before this run, so every served
+                    ' zone gets its own duct.
+                    If immissione And Not haFittiziImmissione Then
                         Dim canaleFittizio As New clTubazione_Aria
                         canaleFittizio.bool_Canale_Di_SI_Principale = False
                         canaleFittizio.Appartenenza = clTubazione_Aria.E_APPARTENENZA.Di_SI
@@ -68,7 +70,7 @@ Partial Public Class cl11300_2017
                         SI_C.DistribuzioneAeraulica.Tubazioni.Add(canaleFittizio)
                     End If
 
-                    If estrazione And Not SI_C.DistribuzioneAeraulica.Tubazioni.HaTubiSecondariFittizi(False) Then
+                    If estrazione And Not haFittiziEstrazione Then
                         Dim canaleFittizio As New clTubazione_Aria
                         canaleFittizio.bool_Canale_Di_SI_Principale = False
                         canaleFittizio.Appartenenza = clTubazione_Aria.E_APPARTENENZA.Di_SI
