@@ -75,10 +75,10 @@ Partial Public Class cl11300_2017
 
         'Dati per la certificazione
         If AbilitaTXT Then swrScrivi.WriteLine("-Dati Certificazione-")
-        If AbilitaTXT Then swrScrivi.WriteLine("CO2_Generatori_C: " & Edificio.out_Certificazione_2013.CO2_Generatori_C_2014)
-        If AbilitaTXT Then swrScrivi.WriteLine("CO2_EnergiaElettrica_C: " & Edificio.out_Certificazione_2013.CO2_EnergiaElettrica_C_2014)
-        If AbilitaTXT Then swrScrivi.WriteLine("Qp_C_nren: " & Edificio.out_Certificazione_2013.Qp_C_nren)
-        If AbilitaTXT Then swrScrivi.WriteLine("Qp_C_ren: " & Edificio.out_Certificazione_2013.Qp_C_ren)
+        If AbilitaTXT Then swrScrivi.WriteLine("CO2_Generatori_C: " & UI.out_Certificazione_2013.CO2_Generatori_C_2014)
+        If AbilitaTXT Then swrScrivi.WriteLine("CO2_EnergiaElettrica_C: " & UI.out_Certificazione_2013.CO2_EnergiaElettrica_C_2014)
+        If AbilitaTXT Then swrScrivi.WriteLine("Qp_C_nren: " & UI.out_Certificazione_2013.Qp_C_nren)
+        If AbilitaTXT Then swrScrivi.WriteLine("Qp_C_ren: " & UI.out_Certificazione_2013.Qp_C_ren)
 
         'Chiudo flusso txt
         If AbilitaTXT Then swrScrivi.Close()
