@@ -441,13 +441,21 @@ Partial Public Class cl11300_2017
                                 If String.IsNullOrEmpty(Dis.GUIDStrutturaAssociata) Then
                                     If strutt.boolxHprimoT = False Then Continue For
                                 Else
-                                    Dim GUIDStrutturaStratigrafica As String
-                                    separatore = Dis.GUIDStrutturaAssociata.Split("_"c)
-                                    If separatore.Length > 1 Then
-                                        GUIDStrutturaStratigrafica = separatore(2)
+                                    Dim GUIDStrutturaStratigrafica As String = ""
+                                    If Dis.GUIDStrutturaAssociata.Contains(";") Then
+                                        separatore = Dis.GUIDStrutturaAssociata.Split(";"c)
                                     Else
-                                        GUIDStrutturaStratigrafica = Dis.GUIDStrutturaAssociata
+                                        separatore = Dis.GUIDStrutturaAssociata.Split("|"c)
                                     End If
+                                    For Each voce As String In separatore
+                                        If voce = "" Then Continue For
+                                        If voce.Contains("_") Then
+                                            GUIDStrutturaStratigrafica = voce.Split("_"c)(2)
+                                        Else
+                                            GUIDStrutturaStratigrafica = voce
+                                        End If
+                                        If dictControllaHprimoT.ContainsKey(GUIDStrutturaStratigrafica) Then Exit For
+                                    Next
                                     If dictControllaHprimoT.ContainsKey(GUIDStrutturaStratigrafica) Then
 
                                         ' Share of the references to this layered structure that
