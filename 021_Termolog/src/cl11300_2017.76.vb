@@ -660,8 +660,9 @@ Partial Public Class cl11300_2017
             Next
 
             ' Auxiliary emission energy is weighted by fp_EnEl_Off. Example: 1000 / (1000 + 50 +
-            ' 2*10) = 1000/1070 ≈ 0.935. This ratio has no isNumero fallback.
+            ' 2*10) = 1000/1070 ≈ 0.935. The isNumero fallback of 1 also applies here.
             ZR.outETA_H_2013.eta_tot_e = ZR.outFABB_IDEALE_H.Qprimo_Stagionale / (ZR.outFABB_IDEALE_H.Qprimo_Stagionale + Ql_e_Stagionale + progettoCorrente.fp_EnEl_Off * Qaux_e_Stagionale)
+            If Not Strumenti.Programma.isNumero(ZR.outETA_H_2013.eta_tot_e) Then ZR.outETA_H_2013.eta_tot_e = 1
             If AbilitaTXT Then swrScrivi.WriteLine("QprimoH_Stagionale: " & ZR.outFABB_IDEALE_H.Qprimo_Stagionale)
             If AbilitaTXT Then swrScrivi.WriteLine("Ql_e_Stagionale come somma ramificazioni: " & Ql_e_Stagionale)
             If AbilitaTXT Then swrScrivi.WriteLine("Qaux_e_Stagionale come somma ramificazioni: " & Qaux_e_Stagionale)
@@ -672,6 +673,7 @@ Partial Public Class cl11300_2017
             ' has to supply what emission then loses. Example: 1050 / (1050 + 30) ≈ 0.972.
             Dim Qrg_out_Stagionale As Double = ZR.outFABB_IDEALE_H.Qprimo_Stagionale + Ql_e_Stagionale
             ZR.outETA_H_2013.eta_tot_rg = (Qrg_out_Stagionale) / (Qrg_out_Stagionale + Ql_rg_Stagionale)
+            If Not Strumenti.Programma.isNumero(ZR.outETA_H_2013.eta_tot_rg) Then ZR.outETA_H_2013.eta_tot_rg = 1
             If AbilitaTXT Then swrScrivi.WriteLine("Qrg_out_Stagionale: " & Qrg_out_Stagionale)
             If AbilitaTXT Then swrScrivi.WriteLine("Ql_rg_Stagionale come somma ramificazioni: " & Ql_rg_Stagionale)
             If AbilitaTXT Then swrScrivi.WriteLine("eta tot rg: " & ZR.outETA_H_2013.eta_tot_rg)
