@@ -268,10 +268,10 @@ Partial Public Class cl11300_2017
             If idControlloPerditaCamino Then
                 R = Epix5_Generazione_B3_Calcola_R(nMese, gen_risultati, gen_XML, False, swrScrivi)
 
-                ' True only when the generator is not fixed power. This is the same call with the
-                ' same arguments as R.
+                ' True only when the generator is not fixed power. This is the same call as R,
+                ' evaluated at minimum power.
                 If idControlloPotenza = 0 Then
-                    Rmin = Epix5_Generazione_B3_Calcola_R(nMese, gen_risultati, gen_XML, False, swrScrivi)
+                    Rmin = Epix5_Generazione_B3_Calcola_R(nMese, gen_risultati, gen_XML, True, swrScrivi)
                 End If
             End If
 
@@ -550,6 +550,8 @@ Partial Public Class cl11300_2017
                 ' with the burner at FiBrAvg.
                 Qafrh = ((Waf * Kaf * (tgn * 3600)) / 1000000)
                 Qbrrh = ((FiBrAvg * Kbr * (tgn * 3600)) / 1000000)
+                tON = tgn
+                tOFF = 0
 
                 If AbilitaTXT Then swrScrivi.WriteLine("Qafrh = (Waf * Kaf * (tgn * 3600)) / 1000000: " & Qafrh)
                 If AbilitaTXT Then swrScrivi.WriteLine("Qbrrh = (FiBrAvg * Kbr * (tgn * 3600)) / 1000000: " & Qbrrh)
