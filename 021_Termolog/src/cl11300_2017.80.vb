@@ -48,9 +48,11 @@ Partial Public Class cl11300_2017
                                     Lista_GUID_SI_gestiti.Add(mysi.GUID)
                                 Else
                                     ' A second zone of the same unit appends to the existing
-                                    ' value. There is no duplicate check, so one GUID can appear
-                                    ' twice.
-                                    pDizioUI_CT_H(classe.GUID_UI) &= "|" & mycentrale.GUID
+                                    ' value, unless that GUID is already in the list, so each
+                                    ' GUID appears once.
+                                    If Array.IndexOf(pDizioUI_CT_H(classe.GUID_UI).Split("|"c), mycentrale.GUID) < 0 Then
+                                        pDizioUI_CT_H(classe.GUID_UI) &= "|" & mycentrale.GUID
+                                    End If
                                 End If
 
                                 Exit For
@@ -76,7 +78,7 @@ Partial Public Class cl11300_2017
                                     Lista_GUID_SI_gestiti.Add(mysi.GUID)
                                     Exit For
                                 Else
-                                    pDizioUI_CT_W(classe.GUID_UI) &= "|" & mycentrale.GUID
+                                    If Array.IndexOf(pDizioUI_CT_W(classe.GUID_UI).Split("|"c), mycentrale.GUID) < 0 Then pDizioUI_CT_W(classe.GUID_UI) &= "|" & mycentrale.GUID
                                     Exit For
                                 End If
 
@@ -100,7 +102,7 @@ Partial Public Class cl11300_2017
                                     Lista_GUID_SI_gestiti.Add(mysi.GUID)
                                     Exit For
                                 Else
-                                    pDizioUI_CT_C(classe.GUID_UI) &= "|" & mycentrale.GUID
+                                    If Array.IndexOf(pDizioUI_CT_C(classe.GUID_UI).Split("|"c), mycentrale.GUID) < 0 Then pDizioUI_CT_C(classe.GUID_UI) &= "|" & mycentrale.GUID
                                     Exit For
                                 End If
 
