@@ -256,7 +256,8 @@ Partial Public Class cl11300_2017
                                     End If
                                     ' Each layer adds ln(outer/inner)/(2·Lambda), with diameters
                                     ' converted from mm to m.
-                                    sommatoria += ((1 / (2 * .Lambda(i))) * Math.Log(.Diametro(i) / 1000 / De)) + (1 / (alfaEsterno * (.Diametro(n) / 1000)))
+                                    sommatoria += ((1 / (2 * .Lambda(i))) * Math.Log(.Diametro(i) / 1000 / De))
+                                    If i = n Then sommatoria += (1 / (alfaEsterno * (.Diametro(n) / 1000)))
                                 Next
 
                                 For mese As Int16 = 0 To 12 - 1
@@ -281,7 +282,8 @@ Partial Public Class cl11300_2017
                                     End If
                                     ' The ground term is ln(4·Z/D)/(2·Lambda_G), with Z in metres
                                     ' and D the outermost layer diameter in metres.
-                                    sommatoria += ((1 / (2 * .Lambda(i))) * Math.Log(.Diametro(i) / 1000 / De)) + ((1 / (2 * lambdaTerreno)) * Math.Log(4 * Z / (.Diametro(n) / 1000)))
+                                    sommatoria += ((1 / (2 * .Lambda(i))) * Math.Log(.Diametro(i) / 1000 / De))
+                                    If i = n Then sommatoria += ((1 / (2 * lambdaTerreno)) * Math.Log(4 * Z / (.Diametro(n) / 1000)))
                                 Next
 
                                 For mese As Int16 = 0 To 12 - 1
@@ -306,7 +308,8 @@ Partial Public Class cl11300_2017
                                     ' Adds a term for a neighbouring pipe at centre distance E:
                                     ' ln(sqrt(1 + 4·Z²/E²))/(2·Lambda_G). Example: Z 1 m and E 0.5
                                     ' m give ln(sqrt(17)) ≈ 1.417/(2·Lambda_G).
-                                    sommatoria += 1 / (2 * .Lambda(i)) * Math.Log(.Diametro(i) / 1000 / De) + 1 / (2 * lambdaTerreno) * Math.Log(4 * Z / (.Diametro(n) / 1000)) + 1 / (2 * lambdaTerreno) * Math.Log(Math.Sqrt(1 + 4 * Z ^ 2 / interasse ^ 2))
+                                    sommatoria += 1 / (2 * .Lambda(i)) * Math.Log(.Diametro(i) / 1000 / De)
+                                    If i = n Then sommatoria += 1 / (2 * lambdaTerreno) * Math.Log(4 * Z / (.Diametro(n) / 1000)) + 1 / (2 * lambdaTerreno) * Math.Log(Math.Sqrt(1 + 4 * Z ^ 2 / interasse ^ 2))
                                 Next
 
                                 For mese As Int16 = 0 To 12 - 1

@@ -90,7 +90,8 @@ Partial Public Class frm_Tubo
                         ' < ... is expected for positive logarithms.
                         dinizio = D(i - 1)
                     End If
-                    SommaDenominatori = SommaDenominatori + 1 / (2 * Lambda(i)) * Math.Log(D(i) / dinizio) + 1 / (AlfaAir * D(NStratiIsolanti))
+                    SommaDenominatori = SommaDenominatori + 1 / (2 * Lambda(i)) * Math.Log(D(i) / dinizio)
+                    If i = NStratiIsolanti Then SommaDenominatori = SommaDenominatori + 1 / (AlfaAir * D(NStratiIsolanti))
                 Next
                 ' Worked example: one layer, d = 50 mm, D1 = 100 mm, λ = 0.04 and α = 10. The
                 ' layer term is ln 2 / 0.08 = 8.664 and the surface term is 1 / (10 × 0.1) = 1.
@@ -114,7 +115,8 @@ Partial Public Class frm_Tubo
                     Else
                         dinizio = D(i - 1)
                     End If
-                    SommaDenominatori = SommaDenominatori + 1 / (2 * Lambda(i)) * Math.Log(D(i) / dinizio) + 1 / (2 * LambdaG) * Math.Log(4 * z / D(NStratiIsolanti))
+                    SommaDenominatori = SommaDenominatori + 1 / (2 * Lambda(i)) * Math.Log(D(i) / dinizio)
+                    If i = NStratiIsolanti Then SommaDenominatori = SommaDenominatori + 1 / (2 * LambdaG) * Math.Log(4 * z / D(NStratiIsolanti))
                 Next
 
                 dInt = Math.PI / SommaDenominatori
@@ -137,7 +139,8 @@ Partial Public Class frm_Tubo
                     End If
                     ' With e = 0, 4z²/e² is infinite for z > 0, the sum becomes infinite and U
                     ' comes out as 0.
-                    SommaDenominatori = SommaDenominatori + 1 / (2 * Lambda(i)) * Math.Log(D(i) / dinizio) + 1 / (2 * LambdaG) * Math.Log(4 * z / D(NStratiIsolanti)) + 1 / (2 * LambdaG) * Math.Log(Math.Sqrt(1 + 4 * z ^ 2 / e ^ 2))
+                    SommaDenominatori = SommaDenominatori + 1 / (2 * Lambda(i)) * Math.Log(D(i) / dinizio)
+                    If i = NStratiIsolanti Then SommaDenominatori = SommaDenominatori + 1 / (2 * LambdaG) * Math.Log(4 * z / D(NStratiIsolanti)) + 1 / (2 * LambdaG) * Math.Log(Math.Sqrt(1 + 4 * z ^ 2 / e ^ 2))
                 Next
 
                 dInt = Math.PI / SommaDenominatori
