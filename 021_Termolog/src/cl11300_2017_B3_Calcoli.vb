@@ -192,7 +192,7 @@ Partial Public Class cl11300_2017
         If AbilitaTXT Then swrScrivi.WriteLine("Qcond: " & B3_Qcond_5)
 
         'R = 100*Qcond/Hi
-        B3_R = 100 * B3_Qcond_5 / B3_Comb_Hi
+        If B3_Comb_Hi <> 0 Then B3_R = 100 * B3_Qcond_5 / B3_Comb_Hi
         If stoCalcolandoMIN Then
             If AbilitaTXT Then swrScrivi.WriteLine("Rmin: " & B3_R)
         Else
@@ -382,7 +382,7 @@ Partial Public Class cl11300_2017
         If AbilitaTXT Then swrScrivi.WriteLine("Qcond: " & B3_Qcond_5)
 
         'Ravg = 100*Qcond/Hi
-        B3_Ravg = 100 * B3_Qcond_5 / B3_Comb_Hi
+        If B3_Comb_Hi <> 0 Then B3_Ravg = 100 * B3_Qcond_5 / B3_Comb_Hi
         If AbilitaTXT Then swrScrivi.WriteLine("Ravg: " & B3_Ravg)
 
         Epix5_Generazione_B3_Calcola_Ravg = B3_Ravg
