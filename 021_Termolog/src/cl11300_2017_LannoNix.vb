@@ -525,6 +525,7 @@ Partial Public Class cl11300_2017
         If (AbilitaTXT = True) Then swrScrivi.WriteLine("")
 
         Dim TextSuffisso As String = ""
+        Dim DivisoreCO2 As Double = outCertificazione.SNetta_H
         ' The choice also sets the unit label. SNetta_H or VLordo_H, whichever applies, has to be
         ' non-zero before this call.
         If (progettoCorrente.CO2_calcolata_diviso_SUPERFICIE_NETTA(CosaCalcolo) = True) Then
@@ -557,6 +558,7 @@ Partial Public Class cl11300_2017
         Else
             ' This branch divides by gross heated volume, matching the KgCO2/m³ label.
             TextSuffisso = "KgCO2/m³"
+            DivisoreCO2 = outCertificazione.VLordo_H
             'CO2 diviso volume lordo
             outCertificazione.CO2_H = (outCertificazione.CO2_Generatori_H_2014 + outCertificazione.CO2_EnergiaElettrica_H_2014) / outCertificazione.VLordo_H
 
@@ -603,21 +605,21 @@ Partial Public Class cl11300_2017
         End If
         '*********************************************************************************************************************************
 
-        If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_H_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_H * outCertificazione.SNetta_H)
-        If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_W_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_W * outCertificazione.SNetta_H)
+        If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_H_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_H * DivisoreCO2)
+        If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_W_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_W * DivisoreCO2)
 
         If (progettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013 = False) Then
-            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_C_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_C * outCertificazione.SNetta_H)
+            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_C_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_C * DivisoreCO2)
         End If
 
         If (progettoCorrente.EdificioNonDotatoDiImpianto_ILL_2013 = False) Then
-            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_L_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_L * outCertificazione.SNetta_H)
+            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_L_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_L * DivisoreCO2)
         End If
         If (progettoCorrente.EdificioNonDotatoDiImpianto_VENT_2013 = False) Then
-            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_V_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_V * outCertificazione.SNetta_H)
+            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_V_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_V * DivisoreCO2)
         End If
         If (progettoCorrente.EdificioNonDotatoDiImpianto_TRA_2013 = False) Then
-            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_T_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_T * outCertificazione.SNetta_H)
+            If (AbilitaTXT = True) Then swrScrivi.WriteLine("CO2_T_nr [" & TextSuffisso.Substring(0, TextSuffisso.Length - 3) & "]: " & outCertificazione.CO2_T * DivisoreCO2)
         End If
 
         ' The hectares always use CO2_gl and gross volume, whichever divisor was chosen above.
