@@ -62,6 +62,7 @@ Public Class cl11300_Consip
             progressBar.value = 0
         End If
 
+        On Error GoTo 0
         AzzeroDati()
         'La prima cazzata:Legge 90 trascina su
         IMPIANTO_UnitaDiCalcolo()
@@ -82,7 +83,6 @@ Public Class cl11300_Consip
     End Sub
 
     Private Sub IMPIANTO_UnitaDiCalcolo()
-        On Error Resume Next
 
         ' A centralised building gets one calculation. Otherwise each unit is calculated and added
         ' to the building output.
@@ -110,7 +110,6 @@ Public Class cl11300_Consip
     ''' </summary>
 
     Private Overloads Sub IMPIANTO_UnitaDiCalcolo_Edificio(ByRef outUnitaCalcolo As TERMOLOG.Archivi.cl_UnitaDiCalcolo_OUTPUT_PerServizio)
-        On Error Resume Next
         AggiornaStato(My.Resources.Energia_primaria0)
 
         Dim sString As StringBuilder = New StringBuilder
@@ -166,8 +165,6 @@ Public Class cl11300_Consip
     End Sub
 
     Private Overloads Sub IMPIANTO_UnitaDiCalcolo_UI(ByRef outUnitaCalcolo As TERMOLOG.Archivi.cl_UnitaDiCalcolo_OUTPUT_PerServizio, UnitàImmobiliare_Autonoma As TERMOLOG.Archivi.Edificio.UnitàImmobiliare)
-
-        On Error Resume Next
         AggiornaStato(My.Resources.Energia_primaria0)
 
         Dim sString As StringBuilder = New StringBuilder
