@@ -107,11 +107,11 @@ Public Class cl11300_Orario
         Dim FromTimeStep As Integer = 336
         Dim ToTimeStep As Integer = MotoreOrario.output_t.Length - 1
 
-        ' If the engine sets either bound above zero, both bounds come from the engine. For
-        ' example, From=100 and To=0 gives an empty loop.
+        ' If the engine sets either bound above zero, the start comes from the engine, and the
+        ' end comes from the engine only when it is above zero; otherwise the end stays the last step loaded.
         If MotoreOrario.general.FromTimeStep > 0 OrElse MotoreOrario.general.ToTimeStep > 0 Then
             FromTimeStep = MotoreOrario.general.FromTimeStep
-            ToTimeStep = MotoreOrario.general.ToTimeStep
+            If MotoreOrario.general.ToTimeStep > 0 Then ToTimeStep = MotoreOrario.general.ToTimeStep
         End If
 
         For i As Integer = FromTimeStep To ToTimeStep
