@@ -371,6 +371,7 @@ Public Class clCalcoloProgetto
 
                     If d.EunaPrecalcolataUmensile Then
                         d.outPRO_H.H = d.Hix(d.Uminore_Mensile(progettoCorrente)) * d.e * d.outPRO_H.btrx
+                        d.outPRO_H.Hw = d.outPRO_H.H
                     Else
                         d.outPRO_H.H = d.Hix(d.U) * d.e * d.outPRO_H.btrx
 
