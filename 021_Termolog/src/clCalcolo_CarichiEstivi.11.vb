@@ -346,7 +346,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         ' Row 3 of group 3 has the smallest swing of any row in its group, from -1.9 to 5.3. Its
         ' peak holds from label 13 to label 15.
         array_Tabella39(3, 3, 5) = -1.9     '3_pesante
-        array_Tabella39(3, 3, 6) = -0.9     '2
+        array_Tabella39(3, 3, 6) = -1.9     '2
         array_Tabella39(3, 3, 7) = -1.4     '3
         array_Tabella39(3, 3, 8) = -1.4     '4
         array_Tabella39(3, 3, 9) = -1.4     '5
