@@ -83,7 +83,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         array_Tabella317(0, 1, 4) = 0.02
         ' Type 2 has the highest hour-6 value of orientation 0 (0.76). Unlike types 0 and 1,
         ' which stay above zero all night, it is exactly 0 from hour 23 through hour 4.
-        array_Tabella317(0, 2, 5) = 0.055
+        array_Tabella317(0, 2, 5) = 0.55
         array_Tabella317(0, 2, 6) = 0.76
         array_Tabella317(0, 2, 7) = 0.73
         array_Tabella317(0, 2, 8) = 0.58
