@@ -449,7 +449,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         array_Tabella38(4, 0, 13) = 14.1
         array_Tabella38(4, 0, 14) = 18.6
         array_Tabella38(4, 0, 15) = 21.9
-        array_Tabella38(4, 0, 16) = 12.5
+        array_Tabella38(4, 0, 16) = 22.5
         array_Tabella38(4, 0, 17) = 23.1
         array_Tabella38(4, 0, 18) = 16.4
         array_Tabella38(4, 0, 19) = 13.1
@@ -829,7 +829,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         array_Tabella38(7, 3, 13) = -0.3
         array_Tabella38(7, 3, 14) = 0.2
         array_Tabella38(7, 3, 15) = 0.8
-        array_Tabella38(7, 3, 16) = 0.3
+        array_Tabella38(7, 3, 16) = 1.3
         array_Tabella38(7, 3, 17) = 1.9
         array_Tabella38(7, 3, 18) = 2.5
         array_Tabella38(7, 3, 19) = 3
