@@ -886,9 +886,9 @@ Partial Public Class clCalcolo_CarichiEstivi
 
         If AbilitaTXT Then swrScrivi.WriteLine("Peso " & outPRO.Peso)
 
-        ' True reads Table 3.8 with the orientation of disp and takes north as the reference.
-        ' False reads Table 3.9 with disp.cmbTetto and takes the shaded case as the reference.
-        If neiCalcoli_Escursione_E_Temperatura Then
+        ' False reads Table 3.8 with the orientation of disp and takes north as the reference.
+        ' True reads Table 3.9 with disp.cmbTetto and takes the shaded case as the reference.
+        If Not neiCalcoli_Escursione_E_Temperatura Then
             'Parete
             outPRO.deltaTem = Me.function_Tabella_3_8_PARETE(function_DaDirezione_Enumerativo(disp), outPRO.Peso, nOra) 'calcolo ad ogni ora con la stessa direzione
             outPRO.deltaTes = Me.function_Tabella_3_8_PARETE(E_Tab_DIREZIONE.N, outPRO.Peso, nOra)
@@ -1005,6 +1005,7 @@ Partial Public Class clCalcolo_CarichiEstivi
             ProcessoEseguibile.StartInfo.FileName = System.IO.Path.Combine(My.Application.Info.DirectoryPath, "setupcsv.exe")
             ProcessoEseguibile.Start()
             ProcessoEseguibile.WaitForExit()
+            ProcessoEseguibile.Dispose()
 
         End If
 
