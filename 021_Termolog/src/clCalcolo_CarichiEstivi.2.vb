@@ -259,7 +259,7 @@ Partial Public Class clCalcolo_CarichiEstivi
         On Error Resume Next
         Select Case epsilon
             Case Is < 1.065
-                function_f21 = -0.00596012
+                function_f21 = -0.0596012
             Case 1.065 To 1.23
                 function_f21 = -0.0189325
             Case 1.23 To 1.5

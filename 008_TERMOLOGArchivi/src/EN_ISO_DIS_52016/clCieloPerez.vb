@@ -100,7 +100,7 @@ Public Class clCieloPerez
         On Error Resume Next
         Select Case epsilon
             Case Is < Method_input_C_46
-                function_f21 = -0.00596012
+                function_f21 = -0.0596012
             Case Method_input_C_46 To Method_input_C_47
                 function_f21 = -0.0189325
             Case Method_input_C_47 To Method_input_C_48
