@@ -65,15 +65,15 @@ Partial Public Class clCalcolo_CarichiEstivi
             '---------------------------------------------------
             'AGGIUNGI vettoriale giorni
             '---------------------------------------------------
-            Dim DataRif As DateTime = CDate(nGiorno + 1 & "/" & progettoCorrente.CarichiEstivi_mese + 1 & "/2010")
-            ' The date string is day/month/year in a fixed non-leap year, and CDate reads it
-            ' with the current culture's date order. CarichiEstivi_mese is zero-based, hence
+            Dim DataRif As DateTime = New DateTime(2010, progettoCorrente.CarichiEstivi_mese + 1, nGiorno + 1)
+            ' The date is built from day, month and year in a fixed non-leap year, whatever
+            ' the current culture's date order. CarichiEstivi_mese is zero-based, hence
             ' the +1. Example: day index 20 with month index 6 gives day of year
             ' 31+28+31+30+31+30+21 = 202.
             Dim NumGiorno As Integer = DataRif.DayOfYear
 
             'NUOVO
-            outPRO_C_Irr.OmegaTerra(nGiorno) = (2 * Math.PI * (NumGiorno - 1)) / 360
+            outPRO_C_Irr.OmegaTerra(nGiorno) = (2 * Math.PI * (NumGiorno - 1)) / 365
 
             'NUOVA
             outPRO_C_Irr.Delta(nGiorno) = 23.45 * Math.Sin((((360 * (284 + NumGiorno)) / 365) * Math.PI) / 180)
@@ -377,10 +377,10 @@ Partial Public Class clCalcolo_CarichiEstivi
                                     ' wall gets 0.5 of the isotropic share and the full
                                     ' horizon term.
                                     Dispersione.outPRO_C_Irr.Iid_sky(nGiorno, nOra) = outPRO_C_Irr.Ihd(nGiorno, nOra) * ((1 - outPRO_C_Irr.f1(nGiorno, nOra)) * ((1 + Math.Cos(Dispersione.beta_radianti)) / 2) + outPRO_C_Irr.f1(nGiorno, nOra) * Dispersione.outPRO_C_Irr.a(nGiorno, nOra) / outPRO_C_Irr.b(nGiorno, nOra) + outPRO_C_Irr.f2(nGiorno, nOra) * Math.Sin(Dispersione.beta_radianti)) 'Pag. 6 appendice A1 - Radiazione Solare
-                                    ' Ground reflection is computed from Ihd only, times
-                                    ' albedo and (1 − cosβ)/2. It is 0 for β = 0 and half of
-                                    ' albedo·Ihd for a vertical wall.
-                                    Dispersione.outPRO_C_Irr.Iid_g(nGiorno, nOra) = outPRO_C_Irr.Ihd(nGiorno, nOra) * clProgetto.function_Albedo(progettoCorrente.CarichiEstivi_Albedo) * ((1 - Math.Cos(Dispersione.beta_radianti)) / 2) 'Pag. 6 appendice A1 - Radiazione Solare
+                                    ' Ground reflection is computed from the global horizontal
+                                    ' Radiazione, times albedo and (1 − cosβ)/2. It is 0 for
+                                    ' β = 0 and half of albedo·Radiazione for a vertical wall.
+                                    Dispersione.outPRO_C_Irr.Iid_g(nGiorno, nOra) = outPRO_C_Ext.Radiazione(nGiorno, nOra) * clProgetto.function_Albedo(progettoCorrente.CarichiEstivi_Albedo) * ((1 - Math.Cos(Dispersione.beta_radianti)) / 2) 'Pag. 6 appendice A1 - Radiazione Solare
                                     Dispersione.outPRO_C_Irr.Iid(nGiorno, nOra) = Dispersione.outPRO_C_Irr.Iid_sky(nGiorno, nOra) + Dispersione.outPRO_C_Irr.Iid_g(nGiorno, nOra) 'Pag. 6 appendice A1 - Radiazione Solare
                                     Dispersione.outPRO_C_Irr.Ii(nGiorno, nOra) = Dispersione.outPRO_C_Irr.Iid(nGiorno, nOra) + Dispersione.outPRO_C_Irr.Iib(nGiorno, nOra) 'Pag. 6 appendice A1 - Radiazione Solare
 
