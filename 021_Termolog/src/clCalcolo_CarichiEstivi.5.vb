@@ -41,7 +41,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                 ' Saturation pressure in Pa, with one coefficient set above 0 °C and another at or
                 ' below it. It depends only on the room setpoint, so it is computed once per room.
                 If LOCALE.TProgetto_C > 0 Then
-                    ElemLoc_prgr.pvs_int = 610.5 * Math.Exp((17.269 * LOCALE.TProgetto_C) / (LOCALE.TProgetto_C + 273.3))
+                    ElemLoc_prgr.pvs_int = 610.5 * Math.Exp((17.269 * LOCALE.TProgetto_C) / (LOCALE.TProgetto_C + 237.3))
                 Else
                     ElemLoc_prgr.pvs_int = 610.5 * Math.Exp((21.875 * LOCALE.TProgetto_C) / (LOCALE.TProgetto_C + 265.5))
                 End If
@@ -56,7 +56,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                         ' pvs_est is a single field overwritten every hour. It must be set before
                         ' x_e_inf and x_e_aria of the same hour read it.
                         If Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora) > 0 Then
-                            ElemLoc_prgr.pvs_est = 610.5 * Math.Exp((17.269 * Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora)) / (Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora) + 273.3))
+                            ElemLoc_prgr.pvs_est = 610.5 * Math.Exp((17.269 * Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora)) / (Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora) + 237.3))
                         Else
                             ElemLoc_prgr.pvs_est = 610.5 * Math.Exp((21.875 * Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora)) / (Me.outPRO_C_Ext.Temperatura_Corretta(GG, Ora) + 265.5))
                         End If
