@@ -248,6 +248,11 @@ Partial Public Class clCalcolo_CarichiEstivi
                         Dim Angolo_AggOrizzontale As Double = 0
                         Dim Angolo_OstrEst As Double = 0
 
+                        ApportoSolare_AggettoVert_Sinistro = Nothing
+                        ApportoSolare_AggettoVert_Destro = Nothing
+                        ApportoSolare_AggettoOrizzontale_Alto = Nothing
+                        ApportoSolare_OstrEst = Nothing
+
                         ' For each kind, only the element with the largest positive Angolo is
                         ' kept, and on ties the first one stays. Skylights and external
                         ' obstructions share one slot. An obstruction counts only if
@@ -504,7 +509,7 @@ Partial Public Class clCalcolo_CarichiEstivi
                                         ' Recomputed because the fin step may have set it to 0;
                                         ' the overhang needs the raw angle.
                                         outDispersionePRO_D_Estivo.BetaOmbre(iGiorno, iOra) = outPRO_C_Irr.DeltaOmbre(iGiorno, iOra) - (ObStrSenzaFin.gamma + 180)
-                                        diff = ObStrSenzaFin.beta - outPRO_C_Irr.Alfa(iGiorno, iOra) * (Math.PI / 180)
+                                        diff = ObStrSenzaFin.beta - outPRO_C_Irr.Alfa(iGiorno, iOra)
                                         Sup_Oriz = 0
 
                                         If AggettoOrizzontale_ AndAlso diff > -90 AndAlso diff < 90 Then
