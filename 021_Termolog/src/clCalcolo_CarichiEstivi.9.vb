@@ -288,8 +288,8 @@ Partial Public Class clCalcolo_CarichiEstivi
     End Sub
 
     Private Sub Lettura_CSV_DatiMeteo_StazioneMeteo()
+        Dim f As Integer = FreeFile()
         Try
-            Dim f As Integer = FreeFile()
 
             'Carico i dati della provincia interessata
             Dim PathFileCSV As String = System.IO.Path.Combine(Folder_Eseguibile_Archivi, progettoCorrente.istanzaComune.Stazione.Provincia & ".csv")
@@ -323,6 +323,7 @@ Partial Public Class clCalcolo_CarichiEstivi
             'Chiudo il file csv
             FileClose(f)
         Catch ex As Exception
+            FileClose(f)
             MsgBox(ex.Message)
         End Try
 
