@@ -152,7 +152,7 @@ Public Class clCalcolo_CarichiEstivi_OUTPUT_Irr
                     value = Val(reader.ReadElementString("v"))
                     dictionary_IrrDIFFUSA_Giorno_BetaGamma_LongitudineComune.Add(k, value)
                 Loop
-                reader.ReadEndElement()
+                If reader.NodeType = XmlNodeType.EndElement AndAlso reader.Name = "dictionary_IrrDIFFUSA_Giorno_BetaGamma_LongitudineComune" Then reader.ReadEndElement()
             End If
 
             ' This consumes the closing OUTPUT_Irr tag so the caller resumes after this block.
@@ -319,7 +319,7 @@ Public Class clCalcolo_CarichiEstivi_OUTPUT
                     reader.ReadStartElement("r")
                     ' This handles a row written as an open and close tag pair instead of a
                     ' self-closing tag.
-                    If reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
+                    If reader.NodeType = XmlNodeType.EndElement AndAlso reader.Name = "r" Then reader.ReadEndElement()
                 Next
             Next
 
