@@ -16,7 +16,7 @@ Public Class clCalcolo_CarichiEstivi_OUTPUT_DatiEsterni
     Public Escursione_giornaliera(30) As Double
 
     Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-        On Error Resume Next
+        On Error GoTo 0
 
         If reader.Name = "OUTPUT_DatiEsterni2" Then
             reader.ReadStartElement("OUTPUT_DatiEsterni2")
