@@ -186,7 +186,7 @@ Public Class clDatabase
         Dim critere_colnome As String
         ' The loop sets the table and its id and name columns. The defaults are "id" and
         ' "descrizione" unless a case overrides them.
-        For k = 1 To 7
+        For k = 0 To 7
             critere_colnome = "descrizione"
             critere_colid = "id"
             Select Case k
@@ -233,8 +233,10 @@ Public Class clDatabase
                     End If
                 End While
                 If dictnomi.Count > 0 Then
+                    readerNomi.Close()
                     For Each cp As KeyValuePair(Of Integer, String) In dictnomi
                         dbcommand.CommandText = String.Format("UPDATE {0} SET {1}='{2}' WHERE {3}={4}", tabella, critere_colnome, cp.Value, critere_colid, cp.Key.ToString)
+                        dbcommand.ExecuteNonQuery()
                     Next
                 End If
             End If
@@ -415,18 +417,23 @@ Public Class clDatabase
         '
         dbcommand.CommandText = "SELECT IDLocale FROM Locali WHERE GUID=''"
         ' Only rows whose GUID is exactly '' are selected. NULL GUIDs do not match.
+        Dim listaGuidLocali As New List(Of String)
         dbReader = dbcommand.ExecuteReader()
         If Not dbReader Is Nothing Then '
             Do While dbReader.Read
                 If Not IsDBNull(dbReader.Item("IDLocale")) Then
                     Dim dbstringa As String
                     dbstringa = String.Format("UPDATE Locali SET Locali.GUID='{0}' WHERE IDLocale={1}", System.Guid.NewGuid.ToString, dbReader.Item("IDLocale"))
-                    dbcommand.CommandText = dbstringa
+                    listaGuidLocali.Add(dbstringa)
                 End If
             Loop
             If Not dbReader.IsClosed Then
                 dbReader.Close()
             End If
+            For Each query As String In listaGuidLocali
+                dbcommand.CommandText = query
+                dbcommand.ExecuteNonQuery()
+            Next
         End If
         '
         cnDB.Close()
@@ -1683,12 +1690,12 @@ Public Class clDatabase
                     End If
                     Dim ramHS As cl_Collezione_Ramificazioni_H = zonaR.Get_Ramificazioni_H_Di_Un_SI_H(SI.GUID)
                     ' A hydronic system may keep up to 2 branches and any other system 1. Beyond
-                    ' that, every branch from index 1 (hydronic) or from index 0 (other) is
-                    ' switched off. For example, a hydronic system with 3 branches leaves only
-                    ' index 0 as it was, while a non-hydronic system with 2 branches has both
-                    ' switched off.
+                    ' that, every branch from index 2 (hydronic) or from index 1 (other) is
+                    ' switched off. For example, a hydronic system with 3 branches leaves
+                    ' indices 0 and 1 as they were, while a non-hydronic system with 2 branches
+                    ' has the second switched off.
                     If (ramHS.Count > IIf(SI.IsIdronico, 2, 1)) Then
-                        For k As Integer = IIf(SI.IsIdronico, 1, 0) To ramHS.Count - 1
+                        For k As Integer = IIf(SI.IsIdronico, 2, 1) To ramHS.Count - 1
                             ramHS(k).boolAttiva_2013 = False
                         Next
                         zonaR.Salva_Ramificazioni_2013()
@@ -1797,7 +1804,7 @@ Public Class clDatabase
                     ' 1 limit.
                     Dim ramCS As cl_Collezione_Ramificazioni_C = zonaR.Get_Ramificazioni_C_Attive_Di_Un_SI_C(SI.GUID, "STATODIFATTO")
                     If (ramCS.Count > IIf(SI.IsIdronico, 2, 1)) Then
-                        For k As Integer = IIf(SI.IsIdronico, 1, 0) To ramCS.Count - 1
+                        For k As Integer = IIf(SI.IsIdronico, 2, 1) To ramCS.Count - 1
                             ramCS(k).boolAttiva_2013 = False
                         Next
                         zonaR.Salva_Ramificazioni_2013()
