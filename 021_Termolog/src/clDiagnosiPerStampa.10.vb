@@ -508,6 +508,7 @@ Partial Public Class clDiagnosiPerStampa
                             ' ≈ 42.2.
                             Dim PS = tx2.Sections.GetItem.Format.PageSize.Width
                             Dim LL = img.Width * 0.026458
+                            img.Dispose()
                             Dim ri = 100 * ((0.85 * (PS * 0.0254)) / (LL)) * MaggiorazioneCaratteri()
 
                             GestoreTxtControl.InserisciImmagine(tx2, nomeImmagineAnnuale, True, ri, ri)
@@ -1463,6 +1464,8 @@ Partial Public Class clDiagnosiPerStampa
                                                                   "containerImpianto", vect_ren1, vect_nren1, vect_ren2, vect_nren2, calcoloOrario)
 
                 chT1.EsportaPhantom(800, 0, 0.0, 1, "", False, False)
+                chT1.Dispose()
+                chT1 = Nothing
 
 
                 If originale = True Then
@@ -1525,6 +1528,7 @@ Partial Public Class clDiagnosiPerStampa
                                 Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeImmagine)
                                 Dim PS = tx4.Sections.GetItem.Format.PageSize.Width
                                 Dim LL = img.Width * 0.026458
+                                img.Dispose()
                                 ' Same scaling as elsewhere but at 25% of the page width; the
                                 ' inventory pies use 40% and the yearly and VAN charts 85%.
                                 Dim ri = 100 * ((0.25 * (PS * 0.0254)) / (LL)) * MaggiorazioneCaratteri()
