@@ -23,9 +23,9 @@ Imports WW.Cad.Model.Tables
 Partial Public Class clDiagnosiPerStampa
 
     Private Sub stampaCopertinaRelazione(ByVal Template As String)
-        ' Errors never reach the caller. Each failing statement is skipped and execution continues
-        ' with the next one.
-        On Error Resume Next
+        ' A failing statement stops the fill: Template is deleted, so the caller's File.Exists check
+        ' leaves it out of the report, and the error is passed on to the caller.
+        On Error GoTo Fallita
         Dim document As Syncfusion.DocIO.DLS.WordDocument = New Syncfusion.DocIO.DLS.WordDocument()
 
         document.Open(Template, Syncfusion.DocIO.FormatType.Doc)
@@ -95,6 +95,10 @@ Partial Public Class clDiagnosiPerStampa
         ' The filled document is written back to the path it was read from.
         document.Save(Template)
         document.Close()
+        Exit Sub
+Fallita:
+        If IO.File.Exists(Template) Then IO.File.Delete(Template)
+        Throw Err.GetException()
     End Sub
 
     Private Sub stampaCap1Relazione(ByVal Template As String)
@@ -144,7 +148,8 @@ Partial Public Class clDiagnosiPerStampa
     End Sub
 
     Private Sub stampaCap3Relazione(ByVal Template As String)
-        On Error Resume Next
+        ' As in stampaCopertinaRelazione, a failing statement deletes Template and passes the error on.
+        On Error GoTo Fallita
         Dim document As Syncfusion.DocIO.DLS.WordDocument = New Syncfusion.DocIO.DLS.WordDocument()
 
         document.Open(Template, Syncfusion.DocIO.FormatType.Doc)
@@ -188,7 +193,11 @@ Partial Public Class clDiagnosiPerStampa
 
         Dim immCopertina As System.Drawing.Image = Nothing
         ' The cover image is used only when its file exists. Otherwise the column holds Nothing.
-        If IO.File.Exists(dictDatiForm("ImmagineCopertina")) Then immCopertina = Strumenti.Immagini.Ridimensiona(Strumenti.Immagini.CaricaImmagine(dictDatiForm("ImmagineCopertina")), 450)
+        If IO.File.Exists(dictDatiForm("ImmagineCopertina")) Then
+            Dim immOriginale As System.Drawing.Image = Strumenti.Immagini.CaricaImmagine(dictDatiForm("ImmagineCopertina"))
+            immCopertina = Strumenti.Immagini.Ridimensiona(immOriginale, 450)
+            If immOriginale IsNot immCopertina Then immOriginale.Dispose()
+        End If
 
 
         ds.Tables("generale_sito").Rows.Add(
@@ -213,12 +222,14 @@ Partial Public Class clDiagnosiPerStampa
         document.MailMerge.ExecuteNestedGroup(ds, arr)
         document.Save(Template)
         document.Close()
+        If immCopertina IsNot Nothing Then immCopertina.Dispose()
         ' TX Text Control loads the template only after DocIO has saved the merged file, so the
         ' photos are added to the already merged text.
         Dim tx As New TextControl
         tx.CreateControl()
         Strumenti.GestoreTxtControl.CaricaFile(tx, Template, False)
 
+        Dim immaginiInserite As New List(Of System.Drawing.Image)
         For Each AF As ApplicationField In tx.ApplicationFields
             ' Both sides are upper-cased, so the field parameter matches in any letter case.
             Select Case AF.Parameters(0).ToUpper()
@@ -241,6 +252,7 @@ Partial Public Class clDiagnosiPerStampa
 
                             If System.IO.File.Exists(dictLocalizzazione.Keys(i - 1)) Then
                                 Dim imm As System.Drawing.Image = Strumenti.Immagini.CaricaImmagine(dictLocalizzazione.Keys(i - 1))
+                                immaginiInserite.Add(imm)
                                 ' Both scale arguments get the same value, so the aspect ratio is
                                 ' kept while the image fills the usable width. For example, a
                                 ' maxWidth of 9000 and an image 3000 wide give 300 for each.
@@ -258,7 +270,13 @@ Partial Public Class clDiagnosiPerStampa
         Next
         Strumenti.GestoreTxtControl.SalvaFile(tx, Template)
         tx.Dispose()
-
+        For Each immInserita As System.Drawing.Image In immaginiInserite
+            immInserita.Dispose()
+        Next
+        Exit Sub
+Fallita:
+        If IO.File.Exists(Template) Then IO.File.Delete(Template)
+        Throw Err.GetException()
 
     End Sub
 
