@@ -469,6 +469,7 @@ Partial Public Class clDiagnosiPerStampa
                             ' before MaggiorazioneCaratteri.
                             Dim ow = (img.Width * 0.026458)
                             Dim w As Integer = 100 * (((0.85 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                            img.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(txBollette, imgBolletta, True, w, w)
                             ' Each image is deleted once placed, so it can be inserted only once.
                             eliminaFile(imgBolletta)
@@ -487,6 +488,7 @@ Partial Public Class clDiagnosiPerStampa
                             Dim ow = (img.Width * 0.026458)
                             Dim w As Integer = 100 * (((0.85 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
 
+                            img.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(txBollette, imgAnnuale, True, w, w)
                             eliminaFile(imgAnnuale)
                         End If
@@ -741,6 +743,7 @@ Partial Public Class clDiagnosiPerStampa
                             ' the page width, so two pies fit side by side.
                             Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
 
+                            img.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgInv1, True, w, w)
 
                             eliminaFile(imgInv1)
@@ -758,6 +761,7 @@ Partial Public Class clDiagnosiPerStampa
 
                             Dim ow = (img.Width * 0.026458)
                             Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                            img.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgInv2, True, w, w)
                             eliminaFile(imgInv2)
                         End If
@@ -772,6 +776,7 @@ Partial Public Class clDiagnosiPerStampa
 
                                 Dim ow = (img.Width * 0.026458)
                                 Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                                img.Dispose()
                                 TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgTot, True, w, w)
                                 eliminaFile(imgTot)
                             End If
@@ -791,6 +796,7 @@ Partial Public Class clDiagnosiPerStampa
 
                             Dim ow = (img.Width * 0.026458)
                             Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                            img.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgInv3, True, w, w)
                             eliminaFile(imgInv3)
                         End If
@@ -804,6 +810,7 @@ Partial Public Class clDiagnosiPerStampa
 
                                 Dim ow = (img.Width * 0.026458)
                                 Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                                img.Dispose()
                                 TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgTot, True, w, w)
                                 eliminaFile(imgTot)
                             End If
@@ -812,9 +819,22 @@ Partial Public Class clDiagnosiPerStampa
                     currentField.Text = ""
 
                 Case "grafico_inventario4".ToUpper
-                    ' Slot 4 only ever holds the cost pie, and only when there are at least three
-                    ' fuels.
-                    If lstBollette.Count >= 3 Then
+                    ' Slot 4 holds the fourth fuel's pie when that fuel exists, and the cost pie
+                    ' when there are exactly three fuels.
+                    If lstBollette.Count >= 4 Then
+                        Dim imgInv4 = IO.Path.Combine(pFoldertemp, "DiagnosiInventario_" & lstBollette(3).NomeCombustibile & ".png")
+                        If IO.File.Exists(imgInv4) Then
+                            TXControl1.Selection.Start = currentField.Start
+                            Dim img As Image = TERMOLOG.Strumenti.Immagini.CaricaImmagine(imgInv4)
+                            Dim pageSize = (TXControl1.Sections.GetItem.Format.PageSize.Width)
+
+                            Dim ow = (img.Width * 0.026458)
+                            Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                            img.Dispose()
+                            TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgInv4, True, w, w)
+                            eliminaFile(imgInv4)
+                        End If
+                    ElseIf lstBollette.Count = 3 Then
                         If IO.File.Exists(imgTot) Then
                             TXControl1.Selection.Start = currentField.Start
                             Dim img As Image = TERMOLOG.Strumenti.Immagini.CaricaImmagine(imgTot)
@@ -822,6 +842,7 @@ Partial Public Class clDiagnosiPerStampa
 
                             Dim ow = (img.Width * 0.026458)
                             Dim w As Integer = 100 * (((0.4 * (pageSize * 0.0254)) / ow) * TERMOLOG.Strumenti.GestoreTxtControl.MaggiorazioneCaratteri)
+                            img.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TXControl1, imgTot, True, w, w)
                             eliminaFile(imgTot)
                         End If
