@@ -212,6 +212,7 @@ Partial Public Class clDiagnosiPerStampa
         ctrChartJS_MediaCalcolo.SetGrafico_Letture(Mese_temp, Mese_tempCalcolo)
         ctrChartJS_MediaCalcolo.CaricaGrafico(False, "", 0.0F)
         ctrChartJS_MediaCalcolo.EsportaPhantom(1600, 0, 0.0F, 0, "", False, False)
+        ctrChartJS_MediaCalcolo.Dispose()
         Mese_temp.Clear()
         Mese_temp = Nothing
         Mese_tempCalcolo.Clear()
@@ -252,6 +253,7 @@ Partial Public Class clDiagnosiPerStampa
                             ' 100 * (0.6 * 21.0 / 42.33) ≈ 29.8, times MaggiorazioneCaratteri.
                             Dim dim_1 As Object = 100 * ((0.6 * (SectionPageWidth * 0.0254)) / Widthtxt) * Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
 
+                            imm.Dispose()
                             TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TextControl, grafico, True, dim_1, dim_1)
                             ' The PNG is deleted after insertion, so a later run finds a file only
                             ' if the chart was exported again.
@@ -701,6 +703,7 @@ Partial Public Class clDiagnosiPerStampa
                                     ' 42.2.
                                     Dim dim_1 As Object = 100 * ((0.85 * (SectionPageWidth * 0.0254)) / Widthtxt) * Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
 
+                                    imm.Dispose()
                                     TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TextControl, graficoT_Int, True, dim_1, dim_1)
                                     eliminaFile(graficoT_Int)
                                 End If
@@ -721,6 +724,7 @@ Partial Public Class clDiagnosiPerStampa
                                         Dim Widthtxt = imm.Width * 0.026458
                                         Dim dim_1 As Object = 100 * ((0.85 * (SectionPageWidth * 0.0254)) / Widthtxt) * Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
 
+                                        imm.Dispose()
                                         TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(TextControl, graficoT_intRAFF, True, dim_1, dim_1)
                                         eliminaFile(graficoT_intRAFF)
                                     End If
