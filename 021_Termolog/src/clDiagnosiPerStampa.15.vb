@@ -13,7 +13,7 @@ Partial Public Class clDiagnosiPerStampa
         ' With On Error Resume Next, any runtime error is skipped and execution resumes at the
         ' next statement. A failing step therefore leaves its variables at their earlier
         ' values instead of aborting the chapter. For example, a bolletta left as Nothing
-        ' makes every bill lookup below keep the previous figure.
+        ' makes every bill lookup below leave the billed figure at zero.
         On Error Resume Next
         Dim txTest As New TXTextControl.TextControl
         txTest.CreateControl()
@@ -118,9 +118,9 @@ Partial Public Class clDiagnosiPerStampa
             End If
 
             ' Each carrier gets its own output file next to the template. Example: template
-            ' "Cap7.doc" with label "GPL" gives "Cap7_GPL.doc". Replace removes every ".doc"
-            ' in the path, not only the extension.
-            OutputFile = Template.Replace(".doc", "") & "_" & label & ".doc"
+            ' "Cap7.doc" with label "GPL" gives "Cap7_GPL.doc". Only the extension of the
+            ' file name is removed; the folder is kept as it is.
+            OutputFile = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Template), System.IO.Path.GetFileNameWithoutExtension(Template) & "_" & label & ".doc")
 
             '*** recupero Qcomb (vettore energia elettrica si determina un valore equivalente di energia termica SIGLA E_DIA)
             '° Ipotesi: contributo di ciascun vettore energetico all'energia totale come da bollette
@@ -147,8 +147,8 @@ Partial Public Class clDiagnosiPerStampa
             If pcinf <= 0 Then Continue For
 
             Dim pdc_mc_kwh As Double
-            Dim pdc_mc_kwh_modello As Double
-            Dim pdc_kwh_anno As Double
+            Dim pdc_mc_kwh_modello As Double = 0
+            Dim pdc_kwh_anno As Double = 0
             Dim scostamento As Double
             ' Cubic metres are shown with a superscript in the report.
             um = um.Replace("m3", "m³")
@@ -520,6 +520,7 @@ Partial Public Class clDiagnosiPerStampa
                             ' 0.85 × 21.0 / 42.33 × 100 ≈ 42.2 %, then multiplied by
                             ' MaggiorazioneCaratteri.
                             Dim percentualeMax As Double = (0.85 * (txApp.Sections.GetItem.Format.PageSize.Width * 0.0254) / (FoImage.Width * 0.026458)) * 100 * Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
+                            FoImage.Dispose()
                             Strumenti.GestoreTxtControl.InserisciImmagine(txApp, FileImage1, True, CInt(percentualeMax), CInt(percentualeMax))
                             eliminaFile(FileImage1)
                         End If
