@@ -492,13 +492,13 @@ Partial Public Class clDiagnosiPerStampa
                     ' A missing chart file leaves the field empty, with no image.
                     If File.Exists(ger) Then
                         Dim immagine As Drawing.Image = Immagini.CaricaImmagine(ger)
-                        ' Both factors divide by the image width. An image 1360 wide gives w = 50
-                        ' and h ≈ 22.06.
+                        ' The width factor divides by the image width and the height factor by the
+                        ' image height. An image 1360 wide gives w = 50.
                         Dim w As Double = 100 * (680 / immagine.Width)
-                        Dim h As Double = 100 * (300 / immagine.Width)
+                        Dim h As Double = 100 * (300 / immagine.Height)
 
                         GestoreTxtControl.InserisciImmagine(ctrlFittizio, ger, True, w, h)
-                        ' The image is loaded only to read its width; the insert itself takes the
+                        ' The image is loaded only to read its size; the insert itself takes the
                         ' file by path.
                         immagine.Dispose()
                         immagine = Nothing
@@ -510,7 +510,7 @@ Partial Public Class clDiagnosiPerStampa
                     If File.Exists(ger) Then
                         Dim immagine As Drawing.Image = Immagini.CaricaImmagine(ger)
                         Dim w As Double = 100 * (680 / immagine.Width)
-                        Dim h As Double = 100 * (300 / immagine.Width)
+                        Dim h As Double = 100 * (300 / immagine.Height)
 
                         GestoreTxtControl.InserisciImmagine(ctrlFittizio, ger, True, w, h)
                         immagine.Dispose()
@@ -524,7 +524,7 @@ Partial Public Class clDiagnosiPerStampa
                     If File.Exists(ger) Then
                         Dim immagine As Drawing.Image = Immagini.CaricaImmagine(ger)
                         Dim w As Double = 100 * (680 / immagine.Width)
-                        Dim h As Double = 100 * (300 / immagine.Width)
+                        Dim h As Double = 100 * (300 / immagine.Height)
 
                         GestoreTxtControl.InserisciImmagine(ctrlFittizio, ger, True, w, h)
                         immagine.Dispose()
@@ -538,7 +538,7 @@ Partial Public Class clDiagnosiPerStampa
                     If File.Exists(ger) Then
                         Dim immagine As Drawing.Image = Immagini.CaricaImmagine(ger)
                         Dim w As Double = 100 * (680 / immagine.Width)
-                        Dim h As Double = 100 * (300 / immagine.Width)
+                        Dim h As Double = 100 * (300 / immagine.Height)
 
                         GestoreTxtControl.InserisciImmagine(ctrlFittizio, ger, True, w, h)
                         immagine.Dispose()
@@ -552,7 +552,7 @@ Partial Public Class clDiagnosiPerStampa
                     If File.Exists(ger) Then
                         Dim immagine As Drawing.Image = Immagini.CaricaImmagine(ger)
                         Dim w As Double = 100 * (680 / immagine.Width)
-                        Dim h As Double = 100 * (300 / immagine.Width)
+                        Dim h As Double = 100 * (300 / immagine.Height)
 
                         GestoreTxtControl.InserisciImmagine(ctrlFittizio, ger, True, w, h)
                         immagine.Dispose()
@@ -566,7 +566,7 @@ Partial Public Class clDiagnosiPerStampa
                     If File.Exists(ger) Then
                         Dim immagine As Drawing.Image = Immagini.CaricaImmagine(ger)
                         Dim w As Double = 100 * (680 / immagine.Width)
-                        Dim h As Double = 100 * (300 / immagine.Width)
+                        Dim h As Double = 100 * (300 / immagine.Height)
 
                         GestoreTxtControl.InserisciImmagine(ctrlFittizio, ger, True, w, h)
                         immagine.Dispose()

@@ -150,13 +150,12 @@ Partial Public Class clProgettoDinamicoPerStampa
                     If IO.File.Exists(nomeFileImmaginedaInserire) Then
 
                         Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeFileImmaginedaInserire)
-                        ' For example, an image 1360 px wide gives 680 / 1360 * 100 = 50 for the
-                        ' width and 300 / 1360 * 100 = 22.06 for the height; CType then rounds
-                        ' these to 50 and 22.
+                        ' For example, an image 1360 x 600 px gives 680 / 1360 * 100 = 50 for the
+                        ' width and 300 / 600 * 100 = 50 for the height.
                         Dim percentualeLarghezza As Double = (680 / img.Width) * 100.0
-                        Dim percentualealtezza As Double = (300 / img.Width) * 100.0
+                        Dim percentualealtezza As Double = (300 / img.Height) * 100.0
                         GestoreTxtControl.InserisciImmagine(xx, nomeFileImmaginedaInserire, True, CType(percentualeLarghezza, Int32), CType(percentualealtezza, Int32))
-                        ' The image is loaded only to read its width, and it is released before
+                        ' The image is loaded only to read its size, and it is released before
                         ' the next field.
                         img.Dispose()
                         img = Nothing
@@ -171,7 +170,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeFileImmaginedaInserire)
                         Dim percentualeLarghezza As Double = (680 / img.Width) * 100.0
-                        Dim percentualealtezza As Double = (300 / img.Width) * 100.0
+                        Dim percentualealtezza As Double = (300 / img.Height) * 100.0
                         GestoreTxtControl.InserisciImmagine(xx, nomeFileImmaginedaInserire, True, CType(percentualeLarghezza, Int32), CType(percentualealtezza, Int32))
                         img.Dispose()
                         img = Nothing
@@ -186,7 +185,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeFileImmaginedaInserire)
                         Dim percentualeLarghezza As Double = (680 / img.Width) * 100.0
-                        Dim percentualealtezza As Double = (300 / img.Width) * 100.0
+                        Dim percentualealtezza As Double = (300 / img.Height) * 100.0
                         GestoreTxtControl.InserisciImmagine(xx, nomeFileImmaginedaInserire, True, CType(percentualeLarghezza, Int32), CType(percentualealtezza, Int32))
                         img.Dispose()
                         img = Nothing
@@ -201,7 +200,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeFileImmaginedaInserire)
                         Dim percentualeLarghezza As Double = (680 / img.Width) * 100.0
-                        Dim percentualealtezza As Double = (300 / img.Width) * 100.0
+                        Dim percentualealtezza As Double = (300 / img.Height) * 100.0
                         GestoreTxtControl.InserisciImmagine(xx, nomeFileImmaginedaInserire, True, CType(percentualeLarghezza, Int32), CType(percentualealtezza, Int32))
                         img.Dispose()
                         img = Nothing
@@ -216,7 +215,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeFileImmaginedaInserire)
                         Dim percentualeLarghezza As Double = (680 / img.Width) * 100.0
-                        Dim percentualealtezza As Double = (300 / img.Width) * 100.0
+                        Dim percentualealtezza As Double = (300 / img.Height) * 100.0
                         GestoreTxtControl.InserisciImmagine(xx, nomeFileImmaginedaInserire, True, CType(percentualeLarghezza, Int32), CType(percentualealtezza, Int32))
                         img.Dispose()
                         img = Nothing
@@ -231,7 +230,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim img As System.Drawing.Image = Immagini.CaricaImmagine(nomeFileImmaginedaInserire)
                         Dim percentualeLarghezza As Double = (680 / img.Width) * 100.0
-                        Dim percentualealtezza As Double = (300 / img.Width) * 100.0
+                        Dim percentualealtezza As Double = (300 / img.Height) * 100.0
                         GestoreTxtControl.InserisciImmagine(xx, nomeFileImmaginedaInserire, True, CType(percentualeLarghezza, Int32), CType(percentualealtezza, Int32))
                         img.Dispose()
                         img = Nothing
