@@ -18,8 +18,8 @@ Partial Public Class clDiagnosiPerStampa
   ''' </summary>
   Private Sub stampaProfiliUso(Template As String)
     ' With On Error Resume Next a failing statement is skipped and execution goes on with the next
-    ' one. The File.Exists checks are what keep a document whose save failed out of the joined
-    ' chapter.
+    ' one. The Err.Number and File.Exists checks are what keep a document whose save failed out of
+    ' the joined chapter.
     On Error Resume Next
     Dim files As New List(Of String)
     Dim fileDest As String
@@ -193,10 +193,11 @@ Partial Public Class clDiagnosiPerStampa
 
       ' Merged once after the month loop, so all twelve rows fill a single MeseSchedule region.
       document.MailMerge.ExecuteNestedGroup(datasetProva, fieldNames)
+      Err.Clear()
       document.Save(nF)
       document.Close()
       ' Only a saved file is added, so a zone whose document failed is left out of the chapter.
-      If IO.File.Exists(nF) Then files.Add(nF)
+      If Err.Number = 0 AndAlso IO.File.Exists(nF) Then files.Add(nF)
 
       ' Each used schedule of the zone gets its own 2b document.
       For Each Sche As Archivi.DIAGNOSI.clScheduling In Sch_Ril
@@ -492,10 +493,11 @@ Partial Public Class clDiagnosiPerStampa
         ' One merge fills the four hourly rows into the tabella2 region.
         document.MailMerge.ExecuteNestedGroup(datasetProva, fieldNames)
 
+        Err.Clear()
         document.Save(nF)
         document.Close()
         ' Only a saved file is added to the list to be joined.
-        If IO.File.Exists(nF) Then files.Add(nF)
+        If Err.Number = 0 AndAlso IO.File.Exists(nF) Then files.Add(nF)
 
       Next
 
@@ -522,10 +524,16 @@ Partial Public Class clDiagnosiPerStampa
       End If
     Next
 
-    ' Template's merged content was already loaded into TXC as the first file, so deleting it here
-    ' loses nothing before it is rewritten with the joined document.
-    If IO.File.Exists(Template) Then IO.File.Delete(Template)
-    Strumenti.GestoreTxtControl.SalvaFile(TXC, Template)
+    ' The joined document is saved to a separate file first, and Template is replaced only when
+    ' the save succeeded.
+    fileDest = Path.Combine(pFoldertemp, "DiagnosiDin_Cap06_joined" & Path.GetExtension(Template))
+    If IO.File.Exists(fileDest) Then IO.File.Delete(fileDest)
+    Err.Clear()
+    Strumenti.GestoreTxtControl.SalvaFile(TXC, fileDest)
+    If Err.Number = 0 AndAlso IO.File.Exists(fileDest) Then
+      If IO.File.Exists(Template) Then IO.File.Delete(Template)
+      IO.File.Move(fileDest, Template)
+    End If
     TXC.Dispose()
     ' Template was added first, so index 0 is always Template. Removing it keeps the cleanup from
     ' deleting the finished chapter.

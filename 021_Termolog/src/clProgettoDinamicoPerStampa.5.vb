@@ -222,14 +222,15 @@ Partial Public Class clProgettoDinamicoPerStampa
 
             '--------------------------------------------------
 
+            Err.Clear()
             oDoc.Save(strFiletempPagina)
             ' The page is saved over its own temporary copy before closing. Only the saved file is
             ' merged later.
             oDoc.Close()
 
-            ' Adds the page to the merge only if the file is on disk. A copy or save that failed
-            ' under On Error Resume Next is skipped.
-            If (System.IO.File.Exists(strFiletempPagina) = True) Then
+            ' Adds the page to the merge only if it was saved. A copy or save that failed under On
+            ' Error Resume Next is skipped.
+            If (Err.Number = 0 AndAlso System.IO.File.Exists(strFiletempPagina) = True) Then
                 ListaRiferimenti.Add(strFiletempPagina)
             End If
 
@@ -533,9 +534,10 @@ Partial Public Class clProgettoDinamicoPerStampa
                 oDoc.MailMerge.ExecuteNestedGroup(ds, Parameters)
                 ' Saved over the detail copy. As with the summary page, it is added to the merge
                 ' list only if the file exists.
+                Err.Clear()
                 oDoc.Save(strFiletempPagina)
                 oDoc.Close()
-                If (System.IO.File.Exists(strFiletempPagina) = True) Then
+                If (Err.Number = 0 AndAlso System.IO.File.Exists(strFiletempPagina) = True) Then
                     ListaRiferimenti.Add(strFiletempPagina)
                 End If
 
@@ -568,10 +570,16 @@ Partial Public Class clProgettoDinamicoPerStampa
         '------------------------------------------
 
 
-        If System.IO.File.Exists(Template) Then System.IO.File.Delete(Template)
-        ' Template is deleted first and then rewritten from the text control. Its earlier content
-        ' survives only because it was loaded as the base document above.
-        Strumenti.GestoreTxtControl.SalvaFile(TxtControl, Template)
+        ' The merged document is saved to a separate file first, and Template is replaced only when
+        ' the save succeeded.
+        strFiletempPagina = Path.Combine(Me.pFoldertemp, "Dinamico_Cap05_2_unito" & Path.GetExtension(Template))
+        If System.IO.File.Exists(strFiletempPagina) Then System.IO.File.Delete(strFiletempPagina)
+        Err.Clear()
+        Strumenti.GestoreTxtControl.SalvaFile(TxtControl, strFiletempPagina)
+        If Err.Number = 0 AndAlso System.IO.File.Exists(strFiletempPagina) Then
+            If System.IO.File.Exists(Template) Then System.IO.File.Delete(Template)
+            System.IO.File.Move(strFiletempPagina, Template)
+        End If
         ' Disposed only after the save. The merged result exists only in this control until
         ' SalvaFile writes it.
         TxtControl.Dispose()
