@@ -22,6 +22,7 @@ Partial Public Class clDiagnosiPerStampa
 
 
         Dim doc As WordDocument = New WordDocument()
+        Try
         doc.Open(Template, FormatType.Doc)
 
         ' With no matching zone the group and its empty paragraphs are removed, and unfilled
@@ -102,6 +103,9 @@ Partial Public Class clDiagnosiPerStampa
 
         ' Salvo il Word nella posizione indicata
         doc.Save(Template)
+        Finally
+            doc.Close()
+        End Try
 
 
     End Sub
