@@ -368,7 +368,7 @@ Partial Public Class clDiagnosiPerStampa
          End If
 
          If flgIntervento_SolareTh Then
-            If System.IO.File.Exists(System.IO.Path.Combine(pFoldertemp, "SolareTermico_" & lastIdTermico & ".doc")) Then
+            If System.IO.File.Exists(System.IO.Path.Combine(pFoldertemp, "SolareTermico_" & lastIdTermico & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))) Then
                FileTemplateDiagnosi_Ritorno = System.IO.Path.Combine(pFoldertemp, "SolareTermico_Copia_" & lastIdFoto & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))
                System.IO.File.Copy(System.IO.Path.Combine(pFoldertemp, "SolareTermico_" & lastIdTermico & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc")), FileTemplateDiagnosi_Ritorno, True)
 

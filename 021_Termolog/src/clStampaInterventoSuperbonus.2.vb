@@ -447,7 +447,7 @@ Partial Public Class clStampaInterventoSuperbonus
             End If
 
             '7 solare termico
-            If esisteSolareTermico AndAlso File.Exists(Path.Combine(pFoldertemp, "SolareTermico_" & GUIDTermico & ".doc")) Then
+            If esisteSolareTermico AndAlso File.Exists(Path.Combine(pFoldertemp, "SolareTermico_" & GUIDTermico & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))) Then
 
                 nomeFile = Path.Combine(pFoldertemp, "SolareTermico_Copia_" & GUIDFoto & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))
                 File.Copy(Path.Combine(pFoldertemp, "SolareTermico_" & GUIDTermico & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc")), nomeFile, True)
