@@ -38,7 +38,10 @@ Partial Public Class clDiagnosiPerStampa
                 ' current-state branch passes False and an empty GUID instead.
                 Dim CalcoloInvolucro As New clSalvataggio_Involucro_2013(AlphaEsp, TipoConfezionabile, MetodoCalcolo, TERMOLOG.Archivi.ClGlobal.edificio, pProgettoCorrente, pFoldertemp, "", True, If(pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI, True, False), Scenario.GUID, False)
                 ' The results must be loaded before the zone loop reads outINV_ZoneRiscaldate.
+                Err.Clear()
                 CalcoloInvolucro.CaricaDaCSV_Cened()
+                ' Only a failed load keeps the totals below from being saved.
+                Dim caricato As Boolean = (Err.Number = 0)
 
                 With outCertificazione
 
@@ -88,7 +91,7 @@ Partial Public Class clDiagnosiPerStampa
                     CalcoloInvolucro = Nothing
                     ' SalvaXML persists the totals assigned above, so those assignments have to
                     ' come first.
-                    .SalvaXML()
+                    If caricato Then .SalvaXML()
                 End With
             End If
             With Scenario
@@ -162,7 +165,10 @@ Partial Public Class clDiagnosiPerStampa
                 ' The current state passes False and an empty GUID, where the improved state
                 ' passes True and Scenario.GUID.
                 Dim CalcoloInvolucro As New clSalvataggio_Involucro_2013(AlphaEsp, TipoConfezionabile, MetodoCalcolo, TERMOLOG.Archivi.ClGlobal.edificio, pProgettoCorrente, pFoldertemp, "", False, If(pChiamatoDa = E_TIPO_STAMPA.DIAGNOSI, True, False), "", False)
+                Err.Clear()
                 CalcoloInvolucro.CaricaDaCSV_Cened()
+                ' Only a failed load keeps the totals below from being saved.
+                Dim caricato As Boolean = (Err.Number = 0)
 
                 With outCertificazione
 
@@ -205,7 +211,7 @@ Partial Public Class clDiagnosiPerStampa
                     .Qi_C = Qi_C
 
                     CalcoloInvolucro = Nothing
-                    .SalvaXML()
+                    If caricato Then .SalvaXML()
                 End With
             End If
 
