@@ -1310,7 +1310,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ds.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL_PMP", GetType(String))
             ds.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL_PMP", GetType(String))
             ds.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL_HYDR", GetType(String))
-            ds.Tables("CancBACS_H").Columns.Add("«classe_HEAT_DISTR_CTRL_HYDR", GetType(String))
+            ds.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL_HYDR", GetType(String))
             ds.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL", GetType(String))
             ds.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL", GetType(String))
             ds.Tables("CancBACS_H").Columns.Add("HEAT_GEN_CTRL_CD", GetType(String))

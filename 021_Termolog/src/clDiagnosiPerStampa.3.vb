@@ -492,6 +492,7 @@ Partial Public Class clDiagnosiPerStampa
                     ' Windows with neither their own shading measure nor an all-windows one
                     ' produce no row.
                     If pSchermatureFinestre.ContainsKey("") OrElse pSchermatureFinestre.ContainsKey(pFinestra.GUID) Then
+                        Dim pSchermaturaAnte As String = SchermaturaDaIndiceAStringa(pFinestra.cmbTipoSchermaturaSolare)
                         ' A shading entry recorded for this specific window takes precedence over
                         ' one applied to all windows. The all-windows entry is used only when the
                         ' window has no entry of its own.
@@ -521,7 +522,7 @@ Partial Public Class clDiagnosiPerStampa
                             End If
                         End If
 
-                        pDataset.Tables("schermatura").Rows.Add(pFinestra.Nome, SchermaturaDaIndiceAStringa(pFinestra.cmbTipoSchermaturaSolare), Fggln.ToString("N2"), pStringaPosizinoeAnte, Fggln2.ToString("N2"))
+                        pDataset.Tables("schermatura").Rows.Add(pFinestra.Nome, pSchermaturaAnte, Fggln.ToString("N2"), pStringaPosizinoeAnte, Fggln2.ToString("N2"))
 
                     End If
                 Next
@@ -1568,7 +1569,7 @@ Partial Public Class clDiagnosiPerStampa
             pDataset.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL_PMP", GetType(String))
             pDataset.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL_PMP", GetType(String))
             pDataset.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL_HYDR", GetType(String))
-            pDataset.Tables("CancBACS_H").Columns.Add("«classe_HEAT_DISTR_CTRL_HYDR", GetType(String))
+            pDataset.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL_HYDR", GetType(String))
             pDataset.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL", GetType(String))
             pDataset.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL", GetType(String))
             pDataset.Tables("CancBACS_H").Columns.Add("HEAT_GEN_CTRL_CD", GetType(String))

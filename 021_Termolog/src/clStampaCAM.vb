@@ -2437,7 +2437,7 @@ Public Class clStampaCAM
         data.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL_PMP", GetType(String))
         data.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL_PMP", GetType(String))
         data.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL_HYDR", GetType(String))
-        data.Tables("CancBACS_H").Columns.Add("«classe_HEAT_DISTR_CTRL_HYDR", GetType(String))
+        data.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL_HYDR", GetType(String))
         data.Tables("CancBACS_H").Columns.Add("HEAT_DISTR_CTRL", GetType(String))
         data.Tables("CancBACS_H").Columns.Add("classe_HEAT_DISTR_CTRL", GetType(String))
         data.Tables("CancBACS_H").Columns.Add("HEAT_GEN_CTRL_CD", GetType(String))
