@@ -8,9 +8,10 @@ Partial Public Class clDiagnosiPerStampa
 
 
     Private Sub stampaSolareFotovoltaico(fileFinale As String, ByVal pScenarioSelezionatoDallUtente As Archivi.Certificazione.Scenario)
-        ' On Error Resume Next skips any failing statement and continues with the next one, so a
-        ' failed template open or merge still reaches the append and the final save.
-        On Error Resume Next
+        ' Errors are not suppressed: a failed template open or merge stops before the append and the
+        ' final save, fileFinale is deleted, so the caller's File.Exists check leaves it out, and the
+        ' error is passed on to the caller.
+        On Error GoTo Fallita
         'inizializza un Word processor di syncfusion
         'ilfinale
         Dim doc As WordDocument = New WordDocument
@@ -187,6 +188,11 @@ Partial Public Class clDiagnosiPerStampa
         ' The document is saved once, after the loop. If no plant file is found, the document is
         ' saved with no sections.
         doc.Save(fileFinale)
+        doc.Close()
+        Exit Sub
+Fallita:
+        If System.IO.File.Exists(fileFinale) Then System.IO.File.Delete(fileFinale)
+        Throw Err.GetException()
 
     End Sub
 
