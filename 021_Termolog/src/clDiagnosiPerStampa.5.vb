@@ -16,9 +16,9 @@ Partial Public Class clDiagnosiPerStampa
     ''' overwritten twice.
     ''' </summary>
     Private Sub stampaTempoRitornoSemplice(ByVal template As String, ByVal pScenarioSelezionatoDallUtente As Archivi.Certificazione.Scenario, ByVal capitolo As String)
-        ' Any failing statement is skipped and the run goes on, so a step can fail silently and
-        ' leave the report partly filled.
-        On Error Resume Next
+        ' A failing statement stops the run: template is deleted, so the caller's File.Exists check
+        ' leaves it out of the report, and the error is passed on to the caller.
+        On Error GoTo Fallita
 
         Dim doc As New WordDocument
         doc.Open(template, Syncfusion.DocIO.FormatType.Automatic)
@@ -183,6 +183,10 @@ Partial Public Class clDiagnosiPerStampa
         End While
         Strumenti.GestoreTxtControl.SalvaFile(pTxtControl, template)
         pTxtControl.Dispose()
+        Exit Sub
+Fallita:
+        If File.Exists(template) Then File.Delete(template)
+        Throw Err.GetException()
 
     End Sub
 #End Region
