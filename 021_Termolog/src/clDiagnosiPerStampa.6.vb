@@ -184,7 +184,7 @@ Partial Public Class clDiagnosiPerStampa
         ' breaks the merge for this section.
         dataSet.Tables.Add("15459CostiSmaltimentoAttualiz")
         dataSet.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati", GetType(System.String))
-        dataSet.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("«15459CostiSmaltimentoAttualizzati_vita", GetType(System.String))
+        dataSet.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_vita", GetType(System.String))
         dataSet.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_anno", GetType(System.String))
         dataSet.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_costo", GetType(System.String))
         dataSet.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_tasso", GetType(System.String))

@@ -2114,7 +2114,7 @@ Public Class clRelazionePDC
         dsStampa = New DataSet
         dsStampa.Tables.Add("15459CostiSmaltimentoAttualiz")
         dsStampa.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati", GetType(String))
-        dsStampa.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("«15459CostiSmaltimentoAttualizzati_vita", GetType(String))
+        dsStampa.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_vita", GetType(String))
         dsStampa.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_anno", GetType(String))
         dsStampa.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_costo", GetType(String))
         dsStampa.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_tasso", GetType(String))

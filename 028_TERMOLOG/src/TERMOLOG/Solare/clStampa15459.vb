@@ -220,7 +220,7 @@ Namespace TERMOLOG.Solare
             ds = New System.Data.DataSet
             ds.Tables.Add("15459CostiSmaltimentoAttualiz")
             ds.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati", GetType(String))
-            ds.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("«15459CostiSmaltimentoAttualizzati_vita", GetType(String))
+            ds.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_vita", GetType(String))
             ds.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_anno", GetType(String))
             ds.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_costo", GetType(String))
             ds.Tables("15459CostiSmaltimentoAttualiz").Columns.Add("15459CostiSmaltimentoAttualizzati_tasso", GetType(String))
