@@ -123,6 +123,7 @@ Partial Public Class clDiagnosiPerStampa
                         Dim img = TERMOLOG.Strumenti.Immagini.CaricaImmagine(percorsoFile)
                         Dim wPag = txtL.Sections.GetItem.Format.PageSize.Width
                         Dim wImmagine = img.Width * 0.026458 ' 1 PX = 0,026458 cm
+                        img.Dispose()
                         ' Percent zoom that makes the image 35% of the page width, with the page
                         ' width taken as hundredths of an inch and turned into cm. For example,
                         ' 827 gives 21.0 cm, so the target is 7.35 cm; a 400 px image is 10.58 cm,
@@ -140,6 +141,7 @@ Partial Public Class clDiagnosiPerStampa
                         Dim img = TERMOLOG.Strumenti.Immagini.CaricaImmagine(percorsoFile)
                         Dim wPag = txtL.Sections.GetItem.Format.PageSize.Width
                         Dim wImmagine = img.Width * 0.026458 ' 1 PX = 0,026458 cm
+                        img.Dispose()
                         Dim zoom As Integer = 100 * ((0.35 * (wPag * 0.0254)) / (wImmagine))
 
                         TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(txtL, percorsoFile, True, zoom, zoom)
@@ -171,6 +173,7 @@ Partial Public Class clDiagnosiPerStampa
        Brushes.Black, _
       New PointF(progress.Width / 2 - (g.MeasureString(testo, _
       SystemFonts.DefaultFont).Width / 2.0), progress.Height / 2 - (g.MeasureString(testo, SystemFonts.DefaultFont).Height / 2.0)))
+        g.Dispose()
     End Sub
 
 
