@@ -107,12 +107,22 @@ Partial Public Class clDiagnosiPerStampa
         ' Only this one section is requested, so the report holds just the energy-bill part.
         sezioni.Add("6")
 
+        Err.Clear()
         StampaRelazioneDiagnosi(sezioni, nomeFile, Nothing, False, Nothing, Nothing)
+        Dim stampaFallita As Boolean = (Err.Number <> 0)
+        Dim descrizioneErrore As String = Err.Description
 
         ' The progress display is stopped before the file is opened, so it does not stay up over
         ' the viewer.
         threadMostraProgress.Abort()
         ' 02/09/2023 rimossa da qui la gestione della form di progress per evitare chiamate incrociate al codice dall'interfaccia
+
+        ' Errors skipped inside the print leave Err set even when the file was written, so only a
+        ' print that produced no file is reported as failed.
+        If stampaFallita AndAlso Not IO.File.Exists(nomeFile) Then
+            MsgBox(descrizioneErrore, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
 
         If IO.File.Exists(nomeFile) Then
             StampaGenerica.ApriFile(nomeFile, False, False)
