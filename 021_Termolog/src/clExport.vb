@@ -19,9 +19,9 @@ Public Class clExport
     ''' <param name="folder">cartella nella quale effettuare l'esportazione</param>
     Public Shared Sub EsportaUI(ByVal listaUI As Generic.List(Of String), ByVal folder As String)
 
-        ' Any failing step, such as a missing igNew.xml or malformed XML, does not stop the
-        ' export. Execution goes on with the next statement, on whatever state the objects hold at
-        ' that point.
+        ' A missing or malformed igNew.xml stops the export before anything is saved. Any other
+        ' failing step does not stop the export. Execution goes on with the next statement, on
+        ' whatever state the objects hold at that point.
         On Error Resume Next
 
         Dim daEliminare As New Generic.List(Of Integer)
@@ -34,6 +34,7 @@ Public Class clExport
 
         Dim destinazione As String = IO.Path.Combine(folder, "igNew.xml")
 
+        Err.Clear()
         Dim s As New IO.StreamReader(destinazione)
         Dim rXML As New Xml.XmlTextReader(s)
         rXML.WhitespaceHandling = Xml.WhitespaceHandling.None
@@ -50,6 +51,7 @@ Public Class clExport
         rXML.ReadEndElement()
         rXML.Close()
         s.Close()
+        If Err.Number <> 0 Then Exit Sub
 
         '------- pulisco i dati delle zone da eliminare --
         For i As Integer = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZone
