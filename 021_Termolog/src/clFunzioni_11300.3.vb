@@ -466,7 +466,7 @@ Partial Public Module clFunzioni_11300
                         '*******************
                     Case 4 To 5, Is < 4
 
-                        DaT = 0.772
+                        DaT = 0.722
                         AT = 0.685
                         Da_TBAE_1 = 0.622
                         A_TBAE_2 = 0.585
@@ -954,7 +954,7 @@ Partial Public Module clFunzioni_11300
                         '*******************
                     Case 5 To 6
                         DaT = 0.736
-                        AT = 0.7221
+                        AT = 0.722
                         Da_TBAE_1 = 0.636
                         A_TBAE_2 = 0.622
                         'nuova assegnazione 
@@ -1049,9 +1049,9 @@ Partial Public Module clFunzioni_11300
                         '*******************
                     Case 4 To 5, Is < 4
 
-                        DaT = 0.662
+                        DaT = 0.622
                         AT = 0.585
-                        Da_TBAE_1 = 0.654
+                        Da_TBAE_1 = 0.542
                         A_TBAE_2 = 0.505
                         'nuova assegnazione 
                         '*******************
@@ -1499,7 +1499,7 @@ Partial Public Module clFunzioni_11300
                         DaT = 1.037
                         AT = 1.018
                         Da_TACC_1 = 0.986
-                        A_TACC_2 = 0.987
+                        A_TACC_2 = 0.967
                         'nuova assegnazione 
                         '*******************
 
