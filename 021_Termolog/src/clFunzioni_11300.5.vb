@@ -711,12 +711,12 @@ Partial Public Module clFunzioni_11300
                         TBSI_Max = 19           'Temperatura a bulbo secco ambiente interno superiore al valore di tabella
 
                         ' Here and in the next two rows, each Dmin is repeated as the next row's
-                        ' Dmax (0.672, then 0.587). This keeps the 40-45 band continuous at 19 and
+                        ' Dmax (0.57, then 0.587). This keeps the 40-45 band continuous at 19 and
                         ' 20 °C indoor, and the values must move together when edited.
                         Bmax = 0.636
                         Bmin = 0.65
                         Dmax = 0.556
-                        Dmin = 0.672
+                        Dmin = 0.57
 
                     Case 19 To 20
 
@@ -727,7 +727,7 @@ Partial Public Module clFunzioni_11300
 
                         Bmax = 0.65
                         Bmin = 0.667
-                        Dmax = 0.672
+                        Dmax = 0.57
                         Dmin = 0.587
 
                     Case 20 To 22, Is > 22
