@@ -308,7 +308,7 @@ Partial Public Module clFunzioni_11300
                     Case 18 To 19
                         x1 = 0.929
                         y1 = 0.948
-                        x2 = 0.821
+                        x2 = 0.831
                         y2 = 0.845
                         yy0 = 18
                         yy1 = 19
@@ -411,7 +411,7 @@ Partial Public Module clFunzioni_11300
                 Select Case TAriaAmbienteInterno
                     Case 16 To 18, Is < 16
                         x1 = 0.928
-                        y1 = 0.88
+                        y1 = 0.979
                         x2 = 0.88
                         y2 = 0.929
                         yy0 = 16
@@ -434,7 +434,7 @@ Partial Public Module clFunzioni_11300
                         x1 = 1.018
                         y1 = 1.054
                         x2 = 0.967
-                        y2 = 1.033
+                        y2 = 1.003
                         yy0 = 20
                         yy1 = 22
                 End Select
