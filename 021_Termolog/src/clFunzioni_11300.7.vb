@@ -18,8 +18,8 @@ Partial Public Module clFunzioni_11300
     ''' Returns a coefficient from a two-way table. The row is chosen by tetaE (bands 26–28, 28–30,
     ''' 30–32) and by D. The value is then interpolated by D within the row and by tetaE between the
     ''' band limits. Example: tetaE 29 and D 0.5 take the 28–30 row 0.461–0.532. The D fraction is
-    ''' 0.039/0.071 ≈ 0.549, which gives aI ≈ 15.92 and aS ≈ 18.25. Half-way across the band, the
-    ''' result is ≈ 17.08.
+    ''' 0.039/0.071 ≈ 0.549, which gives aI ≈ 14.60 and aS ≈ 19.33. Half-way across the band, the
+    ''' result is ≈ 16.96.
     ''' </summary>
     Public Function RAFFRESCAMENTO_ProspettoA10_Fil_d(ByVal tetaE As Double, D As Double) As Double
         ' Any runtime error is skipped and execution carries on with whatever values are already
@@ -94,8 +94,8 @@ Partial Public Module clFunzioni_11300
         Dim aI, [aS] As Single
         ' Tarif3 is always greater than Tarif2 in a matched row, so this divisor is non-zero. It
         ' is 0 only when no row matched.
-        aI = C - (C - f) * (D - Tarif2) / (Tarif3 - Tarif2)
-        [aS] = e - (e - g) * (D - Tarif2) / (Tarif3 - Tarif2)
+        aI = C - (C - e) * (D - Tarif2) / (Tarif3 - Tarif2)
+        [aS] = f - (f - g) * (D - Tarif2) / (Tarif3 - Tarif2)
         If Not TERMOLOG.Strumenti.Programma.isNumero(aI) Then aI = 0
         If Not TERMOLOG.Strumenti.Programma.isNumero([aS]) Then [aS] = 0
         Return ([aS] - aI) / (Tarif1 - Tarif0) * (tetaE - Tarif0) + aI
@@ -168,8 +168,8 @@ Partial Public Module clFunzioni_11300
         Dim aI, [aS] As Single
         ' This is the same two-stage interpolation as in the A10 function; the worked example is
         ' given there.
-        aI = C - (C - f) * (D - Tarif2) / (Tarif3 - Tarif2)
-        [aS] = e - (e - g) * (D - Tarif2) / (Tarif3 - Tarif2)
+        aI = C - (C - e) * (D - Tarif2) / (Tarif3 - Tarif2)
+        [aS] = f - (f - g) * (D - Tarif2) / (Tarif3 - Tarif2)
         If Not TERMOLOG.Strumenti.Programma.isNumero(aI) Then aI = 0
         If Not TERMOLOG.Strumenti.Programma.isNumero([aS]) Then [aS] = 0
         Return ([aS] - aI) / (Tarif1 - Tarif0) * (tetaE - Tarif0) + aI

@@ -10,4 +10,9 @@ Public Class Issue86GTests
         Assert.Equal(0.52, Termolog.clFunzioni_11300.RAFFRESCAMENTO_ProspettoC4_eta1(40, 4.5), 2)
     End Sub
 
+    ''' <summary>Prospetto A.10: at the lower tetaE limit the value runs along D between that limit's own entries (13.5 to 15.5).</summary>
+    <Fact> Sub ProspettoA10_interpola_D_sul_limite_inferiore_di_tetaE()
+        Assert.Equal(14.6, Termolog.clFunzioni_11300.RAFFRESCAMENTO_ProspettoA10_Fil_d(28, 0.5), 2)
+    End Sub
+
 End Class
