@@ -292,8 +292,8 @@ Partial Public Module clFunzioni_11300
                         Fil1 = 13.1 : Fil2 = 14.1
                         y1 = 1.303 : y2 = 1.407
                 End Select
-            ' Below 24 the band is fixed at 18..24 with Fil1 and Fil2 zero. xE therefore reduces
-            ' to Fil3 times the humidity fraction, and yE to Fil4 times it.
+            ' Below 24 the band is fixed at 18..24 with Fil1 and Fil2 zero. xE therefore is 0,
+            ' and yE runs from Fil3 toward Fil4 by the humidity fraction.
             Case Is < 24
                 x1 = 18
                 x2 = 24
@@ -349,11 +349,11 @@ Partial Public Module clFunzioni_11300
                 End Select
         End Select
         'Estrapolazione Lineare
-        xE = Fil1 - (Fil1 - Fil3) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
-        ' xE moves from Fil1 toward Fil3 and yE from Fil2 toward Fil4 by the humidity fraction (D
+        xE = Fil1 - (Fil1 - Fil2) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
+        ' xE moves from Fil1 toward Fil2 and yE from Fil3 toward Fil4 by the humidity fraction (D
         ' - y1) / (y2 - y1). Nothing clamps this fraction, so D below 0.376 or above 1.407 extends
         ' the end bands along the same line.
-        yE = Fil2 - (Fil2 - Fil4) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
+        yE = Fil3 - (Fil3 - Fil4) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
         ' These checks cover xE and yE only. The return divides by x2 - x1, which is positive in
         ' every band above.
         If Not Programma.isNumero(xE) Then xE = 0
@@ -361,8 +361,8 @@ Partial Public Module clFunzioni_11300
         ' The result then moves from xE toward yE by the temperature fraction (tetaE - x1) / (x2 -
         ' x1), also unclamped, so tetaE above 28 or below 18 extends the outer bands. Example:
         ' tetaE = 28 with D = 0.461 picks x1 = 27, x2 = 28 and y1 = 0.461. The humidity fraction
-        ' is about 0, so xE is about 11.3 and yE about 13. The temperature fraction is 1, so the
-        ' result is about 13.
+        ' is about 0, so xE is about 11.3 and yE about 13.5. The temperature fraction is 1, so the
+        ' result is about 13.5.
         Return (((yE - xE) / (x2 - x1)) * (tetaE - x1) + xE)
     End Function
 
@@ -407,7 +407,7 @@ Partial Public Module clFunzioni_11300
                         y1 = 0.376 : y2 = 0.461
                     Case 0.461 To 0.532
                         Fil3 = 6.9 : Fil4 = 8
-                        Fil1 = 4.8 : Fil2 = 5.55
+                        Fil1 = 4.8 : Fil2 = 5.5
                         y1 = 0.461 : y2 = 0.532
                     Case 0.532 To 0.651
                         Fil3 = 8 : Fil4 = 9.7
@@ -504,8 +504,8 @@ Partial Public Module clFunzioni_11300
                         Fil1 = 10.1 : Fil2 = 10.9
                         y1 = 1.303 : y2 = 1.407
                 End Select
-            ' Between 21.5 and 23.5, Fil1 and Fil2 are 0, so xE and yE reduce to Fil3 and Fil4
-            ' times the humidity fraction. Because the cases are tried in order, 21.5 lands here
+            ' Between 21.5 and 23.5, Fil1 and Fil2 are 0, so xE is 0 and yE runs from Fil3 toward
+            ' Fil4 by the humidity fraction. Because the cases are tried in order, 21.5 lands here
             ' and 23.5 lands in the band above.
             Case 21.5 To 23.5
                 x1 = 21.5
@@ -617,15 +617,15 @@ Partial Public Module clFunzioni_11300
                 End Select
         End Select
         'Estrapolazione Lineare
-        xE = Fil1 - (Fil1 - Fil3) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
-        ' xE moves from Fil1 toward Fil3 and yE from Fil2 toward Fil4 by the humidity fraction.
+        xE = Fil1 - (Fil1 - Fil2) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
+        ' xE moves from Fil1 toward Fil2 and yE from Fil3 toward Fil4 by the humidity fraction.
         ' The fraction is unclamped, so D below 0.376 or above 1.407 extends the end bands.
-        yE = Fil2 - (Fil2 - Fil4) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
+        yE = Fil3 - (Fil3 - Fil4) * (D - y1) / (y2 - y1) 'y=f2+(f4-f2)*(x-p1)/(p2-p1) Estrapolazione Lineare Ultimo Intervallo
         If Not Programma.isNumero(xE) Then xE = 0
         If Not Programma.isNumero(yE) Then yE = 0
         ' Example: tetaE = 24.5 with D = 0.651 lands in the 24..25 band and, as the first match,
-        ' in 0.532..0.651. The humidity fraction is about 1, so xE is about 8 and yE about 9.7.
-        ' The temperature fraction is 0.5, so the result is about 8.85.
+        ' in 0.532..0.651. The humidity fraction is about 1, so xE is about 6.7 and yE about 9.7.
+        ' The temperature fraction is 0.5, so the result is about 8.2.
         Return (((yE - xE) / (x2 - x1)) * (tetaE - x1) + xE)
     End Function
 

@@ -15,4 +15,9 @@ Public Class Issue86GTests
         Assert.Equal(14.6, Termolog.clFunzioni_11300.RAFFRESCAMENTO_ProspettoA10_Fil_d(28, 0.5), 2)
     End Sub
 
+    ''' <summary>Prospetto A.13: at 24 °C the dew point runs along D between the 24 °C entries (4.8 to 5.5).</summary>
+    <Fact> Sub ProspettoA13_interpola_D_alla_temperatura_del_limite()
+        Assert.Equal(5.18, Termolog.clFunzioni_11300.RAFFRESCAMENTO_ProspettoA13_Fil_d(24, 0.5), 2)
+    End Sub
+
 End Class
