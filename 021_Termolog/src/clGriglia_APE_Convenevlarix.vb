@@ -146,6 +146,10 @@ Public Class clGriglia_APE_Convenevlarix
 
         On Error Resume Next
 
+        _Calcolato = False
+        _OutCertEdificio = Nothing
+        OutCertUI.Clear()
+
         ' An empty GUID_Scenario means the base calculation. Any other value loads the scenario
         ' outputs for that GUID.
         If String.IsNullOrEmpty(GUID_Scenario) Then
@@ -166,7 +170,7 @@ Public Class clGriglia_APE_Convenevlarix
                         'Ok
                     Else
                         Ui.out_Certificazione_2013 = New clCertificazione_OUTPUT(Ui.Nome, ClGlobal.folderTemp, Ui.GUID, False, False, False, False, "", Nothing, False)
-                        Ui.out_Certificazione_2013.CaricaDaXML()
+                        If Not Ui.out_Certificazione_2013.CaricaDaXML() Then Continue For
                         Ui.out_Certificazione_2013.Certificazione_Legge90 = New clCertificazione_Immagini_Legge90_NormativaNaevlarix(Ui.out_Certificazione_2013)
                         DirectCast(Ui.out_Certificazione_2013.Certificazione_Legge90, clCertificazione_Immagini_Legge90_NormativaNaevlarix).Certificazione(False, False)
                     End If
@@ -192,7 +196,9 @@ Public Class clGriglia_APE_Convenevlarix
                         Dim c As New clCertificazione_OUTPUT
                         ' Unlike the other branches, Nome_Certificazione is not overwritten here,
                         ' so the row label is whatever CaricaDaXML loads.
+                        Err.Clear()
                         c.CaricaDaXML(cert)
+                        If Err.Number <> 0 Then Continue For
                         c.Certificazione_Legge90 = New clCertificazione_Immagini_Legge90_NormativaNaevlarix(c)
                         DirectCast(c.Certificazione_Legge90, clCertificazione_Immagini_Legge90_NormativaNaevlarix).Certificazione(False, False)
                         OutCertUI.Add(c)
@@ -202,7 +208,7 @@ Public Class clGriglia_APE_Convenevlarix
                     For Each Ui As Archivi.Edificio.UnitàImmobiliare In Edificio.UnitàImmobiliari
                         If Not Ui.Dati_Aggiuntivi.InterventoSuperBonus Then Continue For
                         Dim c As New clCertificazione_OUTPUT(Ui.Nome, ClGlobal.folderTemp, Ui.GUID, False, False, True, False, GUID_Scenario, Nothing, False)
-                        c.CaricaDaXML()
+                        If Not c.CaricaDaXML() Then Continue For
                         c.Certificazione_Legge90 = New clCertificazione_Immagini_Legge90_NormativaNaevlarix(c)
                         DirectCast(c.Certificazione_Legge90, clCertificazione_Immagini_Legge90_NormativaNaevlarix).Certificazione(False, False)
                         c.Nome_Certificazione = Ui.Nome
