@@ -148,7 +148,7 @@ Public Class clGriglia_BACS
         ' Without the picture in the program's Immagini folder the row stays empty (its height and Dispose met Nothing).
         If img Is Nothing Then Exit Sub
         Dim pbStyle As New PictureBoxStyleProperties(Grid.Item(nRiga, E_COLONNA.CONTROLLO))
-        pbStyle.Image = img
+        pbStyle.Image = New Bitmap(img)
         pbStyle.SizeMode = PictureBoxSizeMode.CenterImage
 
         ' The row height is read from the image before it is disposed. Reading it after Dispose
