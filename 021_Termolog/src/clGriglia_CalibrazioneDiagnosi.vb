@@ -467,7 +467,7 @@ Public Class clGriglia_CalibrazioneDiagnosi
             End If
         End If
         'T
-        If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_RISC_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_RISC_2013) Then
+        If (IsDiagnosi AndAlso Not IstanzaDiagnosi.EdificioNonDotatoDiImpianto_TRA_2013) OrElse (Not IsDiagnosi AndAlso Not Archivi.ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013) Then
             VALORE_Medio_COMFort = GetQdel_Combustibile(comb, Archivi.clDati.E_SINGOLO_SERVIZIO.T) / consumo0
             VALORE_Medio_tailored = pBolletta.ConsumoMedioAnnuoServizio(Archivi.clDati.E_SINGOLO_SERVIZIO.T)
             If VALORE_Medio_COMFort > 0 OrElse VALORE_Medio_tailored > 0 Then
