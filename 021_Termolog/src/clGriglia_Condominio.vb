@@ -453,9 +453,9 @@ Public Class clGriglia_Condominio
         Tabella_Intestazione(E_TABELLE.FABBISOGNO_RAFFRESCAMENTO)
         Dim cert As clCertificazione_OUTPUT = dictCertif(Edificio.GUID)
         Dim Qcndui As Double
-        If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-            If cert.SNetta_H <> 0 Then
-                Var_Condominio = cert.Qcnd / (cert.SNetta_H * 3.6)
+        If ClGlobal.edificio.CENTRALIZZATO_Raffrescamento Then
+            If cert.SNetta_C <> 0 Then
+                Var_Condominio = cert.Qcnd / (cert.SNetta_C * 3.6)
             Else
                 Var_Condominio = cert.Ep_invol_C_PRO_EFF
             End If
@@ -473,9 +473,9 @@ Public Class clGriglia_Condominio
 
             cert = dictCertif(Edificio.UnitàImmobiliari(i).GUID)
 
-            If Edificio.CENTRALIZZATO_Riscaldamento Then
-                If cert.SNetta_H <> 0 Then
-                    Qcndui = cert.Qcnd / (cert.SNetta_H * 3.6)
+            If Edificio.CENTRALIZZATO_Raffrescamento Then
+                If cert.SNetta_C <> 0 Then
+                    Qcndui = cert.Qcnd / (cert.SNetta_C * 3.6)
                 Else
                     Qcndui = cert.Ep_invol_C_PRO_EFF
                 End If
