@@ -396,6 +396,7 @@ Public Class clGriglia_Illuminazione
 
             For Each ZR As clZonaRiscaldata_11300 In ZoneRiscaldate
 
+                If Edificio.GetUnitàImmobiliare(ZR.GUID_UI) IsNot UI Then Continue For
                 Riga_Illuminazione_ENERGIA_ELETTRICA_ILLUMINAZIONE_ESTERNA(ZR)
                 Tabella_Riga_illuminazione()
             Next
@@ -881,7 +882,7 @@ Public Class clGriglia_Illuminazione
             Case E_RIGA_TABELLA.Carico_medio
                 Grid(nRiga, E_COLONNA.Cosa).Text = My.Resources.Carico_medio_sul_supporto_del_
                 Grid(nRiga, E_COLONNA.Um).Text = "-"
-                Grid(nRiga, E_COLONNA.Gen).Text = Format(DatiTrasporto(cosa), "#0")
+                Grid(nRiga, E_COLONNA.Gen).Text = Format(DatiTrasporto(cosa), "#,##0.00")
 
             Case E_RIGA_TABELLA.Coeff_bilanciamento
                 Grid(nRiga, E_COLONNA.Cosa).Text = My.Resources.Coefficiente_di_bilanciamento_

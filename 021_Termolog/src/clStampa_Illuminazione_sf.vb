@@ -384,6 +384,7 @@ Public Class clStampa_Illuminazione_sf
             rigaVuotaPiccola()
             Riga_Intestazioni_Colonne_Illuminazione(E_ILL_ZONA_LOCALE.ZONA)
             For Each ZR As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldate
+                If Edificio.GetUnitàImmobiliare(ZR.GUID_UI) IsNot UI Then Continue For
                 Riga_Illuminazione_ENERGIA_ELETTRICA_ILLUMINAZIONE_ESTERNA(ZR)
                 Tabella_Riga_illuminazione()
             Next
@@ -732,7 +733,7 @@ Public Class clStampa_Illuminazione_sf
                 GestoreSyncfusion.scriviCella(row, My.Resources.Carico_medio_sul_supporto_del_, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
                 GestoreSyncfusion.scriviCellaVuota(row, 2)
                 GestoreSyncfusion.scriviCella(row, "-", dimensioneFont, 25, Nothing, DLS.HorizontalAlignment.Center)
-                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#0"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
+                GestoreSyncfusion.scriviCella(row, Format(DatiTrasporto(cosa), "#,##0.00"), dimensioneFont, 30, Nothing, DLS.HorizontalAlignment.Right)
             Case E_RIGA_TABELLA.Coeff_bilanciamento
                 GestoreSyncfusion.scriviCella(row, My.Resources.Coefficiente_di_bilanciamento_, dimensioneFont, 45, Nothing, DLS.HorizontalAlignment.Left)
                 GestoreSyncfusion.scriviCellaVuota(row, 2)
