@@ -876,6 +876,8 @@ Public Class clGriglia_Impianto
 													For Each ut In tubi_di_Utenza_Secondario
 														Dim TuboTrovato = DettagliImpianto.Tubazioni_ACQUA_Utenza_Secondario_H.FindByGUID(ut.GUID)
 
+														TitoloTabella(z.Descrizione & " - " & ram.Nome & " - " & Edificio.SistemiImpiantistici_H.Find(ram.GUID_SI).Nome & " - " &
+																	  ut.Descrizione & My.Resources._Utenza, 2, 18)
 														Tabelle_Tubo_ACQUA(TuboTrovato, False)
 														TuboTrovato = Nothing
 

@@ -803,6 +803,8 @@ durNonInserisceTesPrimario:
                                                         ' to get the computed OUT values. A pipe with no
                                                         ' match prints zeros.
                                                         Dim TuboDett = DettagliImpianto.Tubazioni_ACQUA_Utenza_Secondario_H.FindByGUID(Tubo.GUID)
+                                                        TitoloTabella(ZR.Descrizione & " - " & Ram_H.Nome & " - " & Edificio.SistemiImpiantistici_H.Find(Ram_H.GUID_SI).Nome & " - " & Tubo.Descrizione & My.Resources._Utenza)
+                                                        rigaVuotaPiccola()
 
                                                         Tabelle_Tubo_ACQUA(TuboDett, False)
 
