@@ -152,9 +152,9 @@ Public Class clGriglia_RisparmioEP : Inherits clGriglia_Base
 
         'Edificio
         _OutCertEdificio = New clCertificazione_OUTPUT(My.Resources.Intero_edificio, clGlobal.folderTemp, clGlobal.edificio.GUID, False, False, True, False, GUID_Scenario, ClGlobal.E_COSA_CALCOLO.Standard, False)
-        ' This overwrites the flag from the first load, so Calcolato reflects only the
-        ' scenario building load.
-        _Calcolato = Me.OutCertEdificio.CaricaDaXML()
+        ' This combines the flag from the first load with the scenario building load, so
+        ' Calcolato is True only when both load.
+        _Calcolato = Me.OutCertEdificio.CaricaDaXML() AndAlso Me.Calcolato
 
         Me.OutCertUI.Clear()
 

@@ -372,9 +372,9 @@ Public Class clGriglia_RisparmioSemplificato
         End If
 
         _OutCertEdificio = New clCertificazione_OUTPUT(My.Resources.Intero_edificio, folderTemp, ClGlobal.edificio.GUID, False, False, True, False, GUID_Scenario, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
-        ' This overwrites the flag from the ante load, so Calcolato ends up reflecting only
-        ' whether the scenario output loaded.
-        _Calcolato = OutCertEdificio.CaricaDaXML()
+        ' This combines the flag from the ante load with the scenario building load, so
+        ' Calcolato is True only when both load.
+        _Calcolato = OutCertEdificio.CaricaDaXML() AndAlso Calcolato
 
         If QH_el Is Nothing Then
             QH_el = New Dictionary(Of String, Double)
