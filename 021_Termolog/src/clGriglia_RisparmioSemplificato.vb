@@ -176,7 +176,10 @@ Public Class clGriglia_RisparmioSemplificato
         AvanzaProgress()
 
         ' If the scenario output did not load, the grid is left as it is.
-        If Calcolato = False Then Return
+        If Calcolato = False Then
+            ChiudiLog()
+            Return
+        End If
 
         _Grid.BeginUpdate()
 
