@@ -324,7 +324,11 @@ Public Class clIlluminazione
                         End If
 
                     End While
+                    If (reader.Name = "collLocali" AndAlso reader.NodeType = XmlNodeType.EndElement) Then
+                        reader.ReadEndElement()
+                    End If
                 End If
+                ZoneRiscaldate.Add(zr)
                 If (reader.Name = "ZR" AndAlso reader.NodeType = XmlNodeType.EndElement) Then
                     reader.ReadEndElement()
                 End If
@@ -402,16 +406,15 @@ Public Class clIlluminazione
 
     ''' <summary>
     ''' The imported values are written to the same DettagliIlluminazione.xml that CaricaDaXML
-    ''' reads. The save runs even if the import raised an error.
+    ''' reads. The save runs only when the import completed without an error.
     ''' </summary>
     Public Sub SalvaXML_Cened()
         On Error Resume Next
-        CaricaDaCSV_Cened()
-        SalvaXML()
+        If CaricaDaCSV_Cened() Then SalvaXML()
     End Sub
     ''' <summary>
-    ''' Riuscito is set without any check, and On Error Resume Next keeps errors from reaching the
-    ''' caller, so this returns True whenever it completes.
+    ''' On Error Resume Next keeps errors from reaching the caller, so Riuscito is True only when
+    ''' no error was raised while loading the zones or reading the CSV.
     ''' </summary>
     Public Function CaricaDaCSV_Cened() As Boolean
         On Error Resume Next
@@ -429,8 +432,7 @@ Public Class clIlluminazione
             ZoneRiscaldate.RetrieveFromDB(Nothing, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, Edificio, ClCENED_Plus_2_0.UI.GUID, True, False, False)
         End If
 
-        CaricaDaCSV_EnergiaIlluminazione()
-        Riuscito = True
+        Riuscito = CaricaDaCSV_EnergiaIlluminazione() AndAlso Err.Number = 0
 
         Return Riuscito
     End Function
@@ -479,7 +481,7 @@ Public Class clIlluminazione
 
         dtILLUM = Nothing
 
-        Riuscito = True
+        Riuscito = (Err.Number = 0)
 
         Return Riuscito
     End Function
