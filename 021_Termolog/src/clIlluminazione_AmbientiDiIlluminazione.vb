@@ -169,12 +169,14 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                             If objAppotoSolare.Angolo > angHOstr Then
                                 'Trovo il drizzone peggiore
                                 objContribuente.OUT.OstruzioneEsternaPeggiore_ID = objAppotoSolare.Id
+                                angHOstr = objAppotoSolare.Angolo
                             End If
 
                         Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                             If objAppotoSolare.Angolo > angHAggH Then
                                 'Trovo il drizzone peggiore
                                 objContribuente.OUT.AggettoHPeggiore_ID = objAppotoSolare.Id
+                                angHAggH = objAppotoSolare.Angolo
                             End If
 
 
@@ -182,11 +184,13 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
                             If objAppotoSolare.Angolo > angHAggV_SX Then
                                 'Trovo il drizzone peggiore
                                 objContribuente.OUT.AggettoV_SX_Peggiore_ID = objAppotoSolare.Id
+                                angHAggV_SX = objAppotoSolare.Angolo
                             End If
                         Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                             If objAppotoSolare.Angolo > angHAggV_DX Then
                                 'Trovo il drizzone peggiore
                                 objContribuente.OUT.AggettoV_DX_Peggiore_ID = objAppotoSolare.Id
+                                angHAggV_DX = objAppotoSolare.Angolo
                             End If
 
                     End Select
@@ -392,6 +396,7 @@ Public Class clIlluminazione_AmbientiDiIlluminazione
 
                     If AbilitaTXT Then swrScrivi.WriteLine("Disavanzo_Stagionale: " & Ambiente.outILL_Interna.Disavanzo_Stagionale)
                     If AbilitaTXT Then swrScrivi.WriteLine("NGiorni_Stagionale: " & Ambiente.outILL_Interna.NGiorni_Stagionale)
+                    If Ambiente.outILL_Interna.NGiorni_Stagionale = 0 Then Exit Do
 
                     If AbilitaTXT Then swrScrivi.WriteLine("")
                     For MeseCorrente As Integer = 0 To 11

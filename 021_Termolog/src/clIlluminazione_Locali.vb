@@ -514,14 +514,15 @@ Public Class clIlluminazione_Locali
                                     strPRINT.AppendLine("NGiorni_Stagionale: " & LOCALE.outILL.NGiorni_Stagionale)
                                     strPRINT.AppendLine("")
                                 End If
+                                If LOCALE.outILL.NGiorni_Stagionale = 0 Then Exit Do
 
                                 For m = 0 To 11
                                     ' Each receiving month gets a part in proportion to its
                                     ' calendar days, not to its own F_asterisco. Example:
                                     ' Disavanzo_Stagionale 0.3 and NGiorni_Stagionale 334 give a
                                     ' 31-day month 0.3 × 31 / 334 ≈ 0.028. Months with NGiorni 0
-                                    ' get nothing. If NGiorni_Stagionale is 0, the Double division
-                                    ' yields NaN or Infinity rather than raising.
+                                    ' get nothing. With NGiorni_Stagionale 0 every month is already
+                                    ' capped at 1, and the pass ends above.
                                     LOCALE.outILL.Redistribuzione(m) = LOCALE.outILL.Disavanzo_Stagionale * LOCALE.outILL.NGiorni(m) / LOCALE.outILL.NGiorni_Stagionale
                                     LOCALE.outILL.F_asterisco(m) += LOCALE.outILL.Redistribuzione(m)
                                     '--------------------------------------------------------------------------------------------------------------
@@ -1025,6 +1026,7 @@ Public Class clIlluminazione_Locali
                             If AbilitaTXT Then swrScrivi.WriteLine("Disavanzo_Stagionale: " & ZoneNONRisc.outILL.Disavanzo_Stagionale)
                             If AbilitaTXT Then swrScrivi.WriteLine("NGiorni_Stagionale: " & ZoneNONRisc.outILL.NGiorni_Stagionale)
                             If AbilitaTXT Then swrScrivi.WriteLine("")
+                            If ZoneNONRisc.outILL.NGiorni_Stagionale = 0 Then Exit Do
 
                             For m = 0 To 11
                                 ' ===============================
