@@ -87,9 +87,7 @@ Namespace My
                             frm.Dispose()
                             e.ExitApplication = True
                     End Select
-                Finally
-                    ' This Finally runs after either Select branch, so on this fallback path the
-                    ' application always exits, whatever the dialog returned.
+                Catch
                     e.ExitApplication = True
                 End Try
 

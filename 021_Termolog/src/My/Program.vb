@@ -109,7 +109,7 @@ Partial Class MyApplication
                         frm.Dispose()
                         e.ExitApplication = True
                 End Select
-            Finally
+            Catch
                 e.ExitApplication = True
             End Try
         End Try
