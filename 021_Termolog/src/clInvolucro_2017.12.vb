@@ -72,7 +72,7 @@ Partial Public Class clInvolucro_2017
                             Gammah_giorno = ZR.outINV.risultatiHprimo.gammaH_RIF(meseFineMese) + (ZR.outINV.risultatiHprimo.gammaH_RIF(nMese_Da0a11) - ZR.outINV.risultatiHprimo.gammaH_RIF(meseFineMese)) / (gCentraleG + gg2 - gCentraleGmese1) * (giorno + gg2 - gCentraleGmese1)
                         Else
                             If ZR.outINV.risultatiHprimo.gammaH_RIF(meseInizioMese) > 0 Then
-                                Gammah_giorno = ZR.outINV.risultatiHprimo.gammaH_RIF(nMese_Da0a11) + (ZR.outINV.risultatiHprimo.gammaH_RIF(meseInizioMese) - ZR.outINV.risultatiHprimo.gammaH_RIF(nMese_Da0a11)) / gg1 * (giorno - gCentraleG)
+                                Gammah_giorno = ZR.outINV.risultatiHprimo.gammaH_RIF(nMese_Da0a11) + (ZR.outINV.risultatiHprimo.gammaH_RIF(meseInizioMese) - ZR.outINV.risultatiHprimo.gammaH_RIF(nMese_Da0a11)) / (gCentraleGmese2 + gg1 - gCentraleG) * (giorno - gCentraleG)
                             Else
                                 Gammah_giorno = ZR.outINV.risultatiHprimo.gammaH_RIF(meseFineMese) + (ZR.outINV.risultatiHprimo.gammaH_RIF(nMese_Da0a11) - ZR.outINV.risultatiHprimo.gammaH_RIF(meseFineMese)) / (gCentraleG + gg2 - gCentraleGmese1) * (giorno + gg2 - gCentraleGmese1)
                             End If
@@ -222,6 +222,7 @@ Partial Public Class clInvolucro_2017
                 ' Comune_Temperatura_MediaMensile_CALCOLO takes a 0-based month index.
                 temp1 = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(NrMesePrima - 1)
                 deltatot = Math.Abs(DateDiff(DateInterval.Day, dataMesePrima, dataMeseCorrente))
+                If deltatot > 31 Then deltatot = 365 - deltatot
                 delta2B = Math.Abs(DateDiff(DateInterval.Day, dataMeseCorrente, Data))
                 ' For 5 March the distance is 15 - 5 = 10 days out of the 28 days from 15
                 ' February. The result moves 10/28 of the way toward February's mean.
@@ -270,6 +271,7 @@ Partial Public Class clInvolucro_2017
                 temp_interp1 = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(mese - 1)
                 temp1 = progettoCorrente.Comune_Temperatura_MediaMensile_CALCOLO(NrMeseDopo - 1)
                 deltatot = Math.Abs(DateDiff(DateInterval.Day, dataMeseSucc, dataMeseCorrente))
+                If deltatot > 31 Then deltatot = 365 - deltatot
                 delta2B = Math.Abs(DateDiff(DateInterval.Day, dataMeseCorrente, Data))
                 temp_interp2 = temp_interp1 + ((temp1 - temp_interp1) * delta2B / deltatot)
 
@@ -346,6 +348,7 @@ Partial Public Class clInvolucro_2017
                 ' value, which is 0 on first use.
                 rad1 = outINV.dct_Sole_per_beta_gamma(function_KEY_Sole_per_beta_gamma(disp.beta, disp.gamma)).H_GG_SenzaOstruzioni(NrMesePrima - 1)
                 deltatot = Math.Abs(DateDiff(DateInterval.Day, dataMesePrima, dataMeseCorrente))
+                If deltatot > 31 Then deltatot = 365 - deltatot
                 delta2B = Math.Abs(DateDiff(DateInterval.Day, dataMeseCorrente, Data))
                 rad_interp2 = rad_interp1 + ((rad1 - rad_interp1) * delta2B / deltatot)
 
@@ -384,6 +387,7 @@ Partial Public Class clInvolucro_2017
                 rad_interp1 = outINV.dct_Sole_per_beta_gamma(function_KEY_Sole_per_beta_gamma(disp.beta, disp.gamma)).H_GG_SenzaOstruzioni(mese - 1)
                 rad1 = outINV.dct_Sole_per_beta_gamma(function_KEY_Sole_per_beta_gamma(disp.beta, disp.gamma)).H_GG_SenzaOstruzioni(NrMeseDopo - 1)
                 deltatot = Math.Abs(DateDiff(DateInterval.Day, dataMeseSucc, dataMeseCorrente))
+                If deltatot > 31 Then deltatot = 365 - deltatot
                 delta2B = Math.Abs(DateDiff(DateInterval.Day, dataMeseCorrente, Data))
                 rad_interp2 = rad_interp1 + ((rad1 - rad_interp1) * delta2B / deltatot)
 
