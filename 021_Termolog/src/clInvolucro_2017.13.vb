@@ -70,12 +70,14 @@ Partial Public Class clInvolucro_2017
                         ' having no hot water system.
                         If Not .ACSassente OrElse progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 Then
                             ZR.outINV.Qhw_2013_SUtile_UI_ZRconACS += .SUtile 'SUtile come somma totale di tutte le Zone Riscaldate Con ACS di questa UI
-                            If ZR.RecuperoCaloreDocce Then
+                            ' Each zone adds its own showers; a zone not loaded in this run adds none.
+                            Dim zona = ZoneRiscaldate_INV.Find(CInt(.id))
+                            If zona IsNot Nothing AndAlso zona.RecuperoCaloreDocce Then
                                 ACS_Recupero = True
-                                NrDocceRecup += ZR.NrDocceRcupero
-                                NrDocceSenzaRecup += ZR.NrDocceSenzaRcupero
-                                NrVasche += ZR.NrVasche
-                                If EFFSCAMBIATORE = 0.0 Then EFFSCAMBIATORE = ZR.EffScambiatore
+                                NrDocceRecup += zona.NrDocceRcupero
+                                NrDocceSenzaRecup += zona.NrDocceSenzaRcupero
+                                NrVasche += zona.NrVasche
+                                If EFFSCAMBIATORE = 0.0 Then EFFSCAMBIATORE = zona.EffScambiatore
                             End If
                         End If
                     End If

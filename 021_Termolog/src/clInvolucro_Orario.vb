@@ -451,16 +451,18 @@ Public Class clInvolucro_Orario
                         If Not .ACSassente Then
                             ZR.outINV.Qhw_2013_SUtile_UI_ZRconACS += .SUtile
 
-                            If ZR.RecuperoCaloreDocce Then
+                            ' Each zone adds its own showers; a zone not loaded in this run adds none.
+                            Dim zona = ZoneRiscaldate_INV.Find(CInt(.id))
+                            If zona IsNot Nothing AndAlso zona.RecuperoCaloreDocce Then
                                 Qhw2013_bool_ZR_UI_ZRconACS_tutteLeZRResidenziali = True
 
-                                Qhw2013_Ndt_ZR_UI_ZRconACS_tutteLeZRResidenziali += ZR.NrDocceRcupero
-                                Qhw2013_Ndt0 += ZR.NrDocceSenzaRcupero
-                                Qhw2013_NvS_ZR_UI_ZRconACS_tutteLeZRResidenziali += ZR.NrVasche
+                                Qhw2013_Ndt_ZR_UI_ZRconACS_tutteLeZRResidenziali += zona.NrDocceRcupero
+                                Qhw2013_Ndt0 += zona.NrDocceSenzaRcupero
+                                Qhw2013_NvS_ZR_UI_ZRconACS_tutteLeZRResidenziali += zona.NrVasche
 
                                 ' Only the first non-zero exchanger efficiency found is kept.
                                 If Qhw2013_EffScambiatore_ZR_UI_ZRconACS_tutteLeZRResidenziali = 0 Then
-                                    Qhw2013_EffScambiatore_ZR_UI_ZRconACS_tutteLeZRResidenziali += ZR.EffScambiatore
+                                    Qhw2013_EffScambiatore_ZR_UI_ZRconACS_tutteLeZRResidenziali += zona.EffScambiatore
                                 End If
 
                             End If

@@ -1,0 +1,44 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports TERMOLOG.Archivi
+Imports Xunit
+
+' Issue 88 (A): the UNI/TS 11300 envelope (clInvolucro_2017 and its CONSIP and hourly variants).
+Public Class Issue88ATests
+
+    Private Shared Function Cartella() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i88a_" & Guid.NewGuid().ToString("N"))).FullName
+    End Function
+
+    Private Shared Function Privato(o As Object, nome As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)
+    End Function
+
+    Private Shared Function Involucro(p As clProgetto, d As String) As Termolog.clInvolucro_2017
+        Return New Termolog.clInvolucro_2017(New Edificio.Edificio(True), p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, ClGlobal.E_COME_CALCOLO_INVOLUCRO.EFFETTIVO)
+    End Function
+
+    ''' <summary>Hot water of a unit with two residential zones, showers with heat recovery in the second only: the first zone's
+    ''' need takes the unit's recovery coefficient (efficiency 0.5, two showers with recovery: 0.5 · 0.85 · 0.4 · 2 / (0.4 · 2)).</summary>
+    <Fact> Sub Recupero_docce_dell_unita_dalle_zone_che_lo_hanno()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        ClGlobal.prog = p
+        Dim ui = Guid.NewGuid().ToString()
+        With p.IstanzaProprieta
+            .gb_numZone = 2
+            ReDim .gb_Zone(2)
+            .gb_Zone(1) = New clProprietaProgetto.TIPO_ZONE With {.id = 1, .Nome = "Giorno", .GUIDUI_ZR = ui, .GUIDZona = "z1", .Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1, .SUtile = 60}
+            .gb_Zone(2) = New clProprietaProgetto.TIPO_ZONE With {.id = 2, .Nome = "Notte", .GUIDUI_ZR = ui, .GUIDZona = "z2", .Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1, .SUtile = 40}
+        End With
+        Dim giorno As New Edificio.clZonaRiscaldata_11300(p, d) With {.Id = 1, .GUID = "z1", .GUID_UI = ui, .Descrizione = "Giorno", .Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1, .SupUtile = 60}
+        Dim notte As New Edificio.clZonaRiscaldata_11300(p, d) With {.Id = 2, .GUID = "z2", .GUID_UI = ui, .Descrizione = "Notte", .Classificazione = clProgetto.E_CLASSIFICAZIONE.E_1_1, .SupUtile = 40,
+            .RecuperoCaloreDocce = True, .EffScambiatore = 0.5, .NrDocceRcupero = 2}
+        Dim inv = Involucro(p, d)
+        inv.ZoneRiscaldate_INV = New Edificio.clCollezione_ZoneRiscaldate(p, d) From {giorno, notte}
+        Dim relazione = inv.INVOLUCRO_QhW(giorno)
+        Assert.Contains("Coefficiente di recupero del calore di UI: " & CStr(0.5 * 0.85 * 0.4 * 2 / (0.4 * (2 + 0) + 0)) & Environment.NewLine, relazione)
+    End Sub
+
+End Class
