@@ -579,6 +579,15 @@ Partial Public Class clInvolucro_2017
             Next
         End If
 
+        If Err.Number <> 0 Then
+            Dim oErr As New clErrore
+            oErr.Categoria = clErrore.E_CATEGORIA.Tecnico
+            oErr.Descrizione = String.Format("Errore durante il caricamento delle zone climatizzate: {0}", Err.Description)
+            oErr.Grave = True
+            oErr.ErroreDiCalcolo = True
+            gestioneProblematiche.Add(oErr)
+        End If
+
         ' The flag is set last, after ventilation loading. Because of On Error Resume Next it
         ' marks that the thread finished, not that loading succeeded.
         ZR_Recuperate_Thread = True
@@ -597,6 +606,15 @@ Partial Public Class clInvolucro_2017
         ZoneNON_e_SerreSolari_INV = New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, folderTemp)
         ZoneNON_e_SerreSolari_INV.RetrieveFromDB_ZNR_SerreSolari(cnnREL, True, _VERIFICA_SUD)
 
+        If Err.Number <> 0 Then
+            Dim oErr As New clErrore
+            oErr.Categoria = clErrore.E_CATEGORIA.Tecnico
+            oErr.Descrizione = String.Format("Errore durante il caricamento delle zone non climatizzate e delle serre solari: {0}", Err.Description)
+            oErr.Grave = True
+            oErr.ErroreDiCalcolo = True
+            gestioneProblematiche.Add(oErr)
+        End If
+
         ' Set even if loading raised an error, for the same reason as ZR_Recuperate_Thread.
         ZNON_Recuperate_Thread = True
 
@@ -610,6 +628,15 @@ Partial Public Class clInvolucro_2017
         ' False where the unheated-zone loader passes True and has no ground-check argument.
         EdificiConfinanti_INV = New Archivi.Edificio.clCollezione_ZoneConfinanti(progettoCorrente, folderTemp)
         EdificiConfinanti_INV.RetrieveFromDB_SoloEdificiConfinanti(cnnREL, False)
+
+        If Err.Number <> 0 Then
+            Dim oErr As New clErrore
+            oErr.Categoria = clErrore.E_CATEGORIA.Tecnico
+            oErr.Descrizione = String.Format("Errore durante il caricamento degli edifici confinanti: {0}", Err.Description)
+            oErr.Grave = True
+            oErr.ErroreDiCalcolo = True
+            gestioneProblematiche.Add(oErr)
+        End If
 
         ' Set even if loading raised an error. It marks that the thread finished, not that loading
         ' succeeded.
