@@ -16,14 +16,14 @@ Partial Public Class clInvolucro_2017
         ' The flag goes back to False before the caches are cleared, so lookups made during the
         ' new load wait on the new thread rather than trusting an earlier completion.
         Strutture_Caricate_Thread = False
+        ' Each earlier run is aborted and awaited before the caches are cleared, so it stops adding
+        ' entries to the dictionaries that are cleared or replaced.
+        If ThreadStrutture IsNot Nothing Then ThreadStrutture.Abort() : ThreadStrutture.Join()
         dictionarySTRUTTURE_VERSO_TERRENO.Clear()
         dictionaryPRECALCOLATE.Clear()
         dictionaryFINESTRE.Clear()
         dictionaryCALCOLO_SFASAMENTO.Clear()
 
-        ' Each earlier run is aborted before the new one starts, so it stops adding entries to the
-        ' dictionaries that were just cleared or replaced.
-        If ThreadStrutture IsNot Nothing Then ThreadStrutture.Abort()
         ThreadStrutture = New Threading.Thread(AddressOf Me.CaricaStruttura_Thread)
         ThreadStrutture.Start()
 
@@ -51,9 +51,9 @@ Partial Public Class clInvolucro_2017
 
     Protected ReadOnly Property dict_STRUTTURE_VERSO_TERRENO(ByVal id As Integer) As Pavimento
         Get
-            ' Join happens only when the load is unfinished and the id is missing, so an id the
-            ' loader has already stored is returned without waiting.
-            If Not Strutture_Caricate_Thread AndAlso (Not dictionarySTRUTTURE_VERSO_TERRENO.ContainsKey(id)) Then
+            ' Join happens whenever the load is unfinished, so the dictionary is never read while
+            ' the loader is still writing to it.
+            If Not Strutture_Caricate_Thread Then
                 ThreadStrutture.Join()
             End If
             ' This runs on the calling thread and uses no shared connection; the result is cached,
@@ -71,7 +71,7 @@ Partial Public Class clInvolucro_2017
 
     Protected ReadOnly Property dict_PRECALCOLATE(ByVal id As Integer) As Precalcolata
         Get
-            If Not Strutture_Caricate_Thread AndAlso (Not dictionaryPRECALCOLATE.ContainsKey(id)) Then
+            If Not Strutture_Caricate_Thread Then
                 ThreadStrutture.Join()
             End If
             If Strutture_Caricate_Thread AndAlso (Not dictionaryPRECALCOLATE.ContainsKey(id)) Then
@@ -87,7 +87,7 @@ Partial Public Class clInvolucro_2017
 
     Protected ReadOnly Property dict_FINESTRE(ByVal id As Integer) As Finestra
         Get
-            If Not Strutture_Caricate_Thread AndAlso (Not dictionaryFINESTRE.ContainsKey(id)) Then
+            If Not Strutture_Caricate_Thread Then
                 ThreadStrutture.Join()
             End If
             If Strutture_Caricate_Thread AndAlso (Not dictionaryFINESTRE.ContainsKey(id)) Then
@@ -129,7 +129,7 @@ Partial Public Class clInvolucro_2017
 
     Protected ReadOnly Property dict_OPACHE(ByVal id As Integer) As Opaca
         Get
-            If Not Strutture_Caricate_Thread AndAlso (Not dictionaryOPACHE.ContainsKey(id)) Then
+            If Not Strutture_Caricate_Thread Then
                 ThreadStrutture.Join()
             End If
             If Strutture_Caricate_Thread AndAlso (Not dictionaryOPACHE.ContainsKey(id)) Then
@@ -146,7 +146,7 @@ Partial Public Class clInvolucro_2017
 
     Private ReadOnly Property dict_CALCOLO_SFASAMENTO(ByVal id As Integer) As Sfasamento.Sfasamento_Calcolo
         Get
-            If Not Strutture_Caricate_Thread AndAlso (Not dictionaryCALCOLO_SFASAMENTO.ContainsKey(id)) Then
+            If Not Strutture_Caricate_Thread Then
                 ThreadStrutture.Join()
             End If
             If Strutture_Caricate_Thread AndAlso (Not dictionaryCALCOLO_SFASAMENTO.ContainsKey(id)) Then
@@ -297,7 +297,7 @@ Partial Public Class clInvolucro_2017
             Next
             ' Stop is checked once per heated zone, so a stop request waits for the current zone;
             ' an early exit leaves the flag False.
-            If StopThread Then Exit Sub
+            If StopThread Then Call clHelperDBSqlCE.ChiudiDB(cnStrutture) : Exit Sub
         Next
 
 
@@ -339,7 +339,7 @@ Partial Public Class clInvolucro_2017
                         'Serre solari e strutture edilizie preesistenti NON HANNO SFASAMENTO 
                 End Select
             Next
-            If StopThread Then Exit Sub
+            If StopThread Then Call clHelperDBSqlCE.ChiudiDB(cnStrutture) : Exit Sub
         Next
 
 
