@@ -55,6 +55,7 @@ Partial Public Class clInvolucro_2017
                     ' Windows are cached by verso and year only, with no structure category.
                     Dim keyFinestre As String = function_KEY_ULimite_FINESTRE(versoDisp, dataImposta)
                     If Not (dictionary_ULimite_FINESTRE.ContainsKey(keyFinestre)) Then
+                        Err.Clear()
                         Dim ulim As Archivi.ULimiteStruttura
                         ulim = New Termolog.Archivi.ULimiteStruttura(folderTemp)
                         ulim.Verso = versoDisp
@@ -66,6 +67,7 @@ Partial Public Class clInvolucro_2017
                         ' first cached.
                         struct.ULimite = ulim.CalcolaULimite_Finestra(CosaCalcolo)
                         ulim = Nothing
+                        If Err.Number <> 0 Then Return 0.0
                         dictionary_ULimite_FINESTRE.Add(keyFinestre, struct)
                     End If
                     ' The stored limit is a Single and is widened to Double on return.
@@ -148,6 +150,7 @@ Partial Public Class clInvolucro_2017
                     ' Each category, verso and year is calculated once and then served from the
                     ' dictionary. Both dictionaries must be created before U is first called.
                     If Not (dictionary_ULimite_STRUTTURE.ContainsKey(key)) Then
+                        Err.Clear()
                         Dim ucalc = New Termolog.Archivi.ULimiteStruttura(folderTemp)
                         ucalc.Verso = versoDisp
                         ucalc.CategoriaStruttura = CategoriaStruttura
@@ -160,6 +163,7 @@ Partial Public Class clInvolucro_2017
                         ' added.
                         struct.ULimite = ucalc.CalcolaULimite_Struttura(CosaCalcolo)
                         ucalc = Nothing
+                        If Err.Number <> 0 Then Return 0.0
                         dictionary_ULimite_STRUTTURE.Add(key, struct)
                     End If
 
