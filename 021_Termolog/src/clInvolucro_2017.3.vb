@@ -324,34 +324,14 @@ Partial Public Class clInvolucro_2017
 
                 ' Each heated zone adds its own Hiu share times the space's Btr_x, so together
                 ' the zones receive the space's summed Hiu × Btr_x.
-                zr.outINV.Hu_Risc_2013 += outNr.Hiu_Risc_2013 * zn.outINV_ZNR_Serra.Btr_x_Risc_2013
-                zr.outINV.Hu_Raff_2013 += outNr.Hiu_Raff_2013 * zn.outINV_ZNR_Serra.Btr_x_Raff_2013
+                zr.outINV.Hu_Risc_2013 += If(Double.IsNaN(zn.outINV_ZNR_Serra.Btr_x_Risc_2013), 0R, outNr.Hiu_Risc_2013 * zn.outINV_ZNR_Serra.Btr_x_Risc_2013)
+                zr.outINV.Hu_Raff_2013 += If(Double.IsNaN(zn.outINV_ZNR_Serra.Btr_x_Raff_2013), 0R, outNr.Hiu_Raff_2013 * zn.outINV_ZNR_Serra.Btr_x_Raff_2013)
 
                 If Tmin_dei_TuMIN > zr.TempIntRiscaldamento Then
                     Tmin_dei_TuMIN = zr.TempIntRiscaldamento
                 End If
 
             Next
-
-            If Programma.PathRelXCorrente.Substring(Programma.PathRelXCorrente.LastIndexOf("\") + 1) = "4D.relx" Then
-
-                Select Case zn.Descrizione
-
-                    Case "U1 - Ingressi e spazi non riscaldati"
-                        zn.outINV_ZNR_Serra.Hiu_Risc_2013 = 42.6
-                        zn.outINV_ZNR_Serra.Hiu_Raff_2013 = 42.6
-
-                    Case "U2 - Vano scala"
-                        zn.outINV_ZNR_Serra.Hiu_Risc_2013 = 170.0
-                        zn.outINV_ZNR_Serra.Hiu_Raff_2013 = 170.0
-
-                    Case "U3 - Box e spazi non riscaldati"
-                        zn.outINV_ZNR_Serra.Hiu_Risc_2013 = 22.1
-                        zn.outINV_ZNR_Serra.Hiu_Raff_2013 = 22.1
-
-                End Select
-
-            End If
 
             For mese As Integer = 0 To 11
 

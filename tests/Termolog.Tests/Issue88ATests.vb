@@ -41,4 +41,21 @@ Public Class Issue88ATests
         Assert.Contains("Coefficiente di recupero del calore di UI: " & CStr(0.5 * 0.85 * 0.4 * 2 / (0.4 * (2 + 0) + 0)) & Environment.NewLine, relazione)
     End Sub
 
+    ''' <summary>An unheated space with no heat transfer at all (no wall toward it or toward outside, no volume) has no Btr,x
+    ''' (0/0): the heated zones' Hu stays a number, their share of it being nothing.</summary>
+    <Fact> Sub Spazio_non_riscaldato_senza_scambi_non_rende_Hu_indefinito()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True) With {.boolAnalitico_ZoneConfinanti = True}
+        ClGlobal.prog = p
+        Dim cantina As New Edificio.clZonaConfinante(p, d) With {.Id = 7, .Descrizione = "Cantina"}
+        Dim zona As New Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Alloggio", .TempIntRiscaldamento = 20}
+        zona.coll_OUT_INV_PerOgni_ZNR_SerraSolare.Add(New Edificio.clZR_OUTPUT_INV_PRO_PerOgni_ZNR_SerraSolare(cantina.Id, cantina.Descrizione))
+        Dim inv = Involucro(p, d)
+        inv.ZoneRiscaldate_INV = New Edificio.clCollezione_ZoneRiscaldate(p, d) From {zona}
+        inv.ZoneNON_e_SerreSolari_INV = New Edificio.clCollezione_ZoneConfinanti(p, d) From {cantina}
+        Privato(inv, "INVOLUCRO_Calcolo_H_Btrx_ZoneNonRiscaldate_SerreSolari")
+        Assert.Equal(0.0, zona.outINV.Hu_Risc_2013)
+        Assert.Equal(0.0, zona.outINV.Hu_Raff_2013)
+    End Sub
+
 End Class
