@@ -52,6 +52,7 @@ Partial Public Class clInvolucro_2017
                 Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                     ' If the structure ID has no window, the whole window branch is skipped, so
                     ' that dispersion adds no gain and no extra flow.
+                    FIN = Nothing
                     FIN = dict_FINESTRE(disp.IDStruttura)
 
                     If FIN Is Nothing = False Then

@@ -95,7 +95,8 @@ Partial Public Class clInvolucro_2017
 
                         ' If the lookup gives Nothing, the whole window branch is skipped and the
                         ' element adds nothing.
-                        Dim myFinestra As Finestra = dict_FINESTRE(DisperSerra.IDStruttura)
+                        Dim myFinestra As Finestra = Nothing
+                        myFinestra = dict_FINESTRE(DisperSerra.IDStruttura)
 
                         If (myFinestra) IsNot Nothing Then
 
