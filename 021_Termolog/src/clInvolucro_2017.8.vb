@@ -54,8 +54,7 @@ Partial Public Class clInvolucro_2017
         If Finestra.DisperdeVerso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.Nord).ToLower OrElse Finestra.DisperdeVerso.ToLower = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ORIZZONTALE).ToLower Then
             st.Append("Asol_est (mese di LUGLIO): ") : st.AppendLine(disp.OutINV.Asol_est_LUGLIO)
         Else
-            disp.OutINV.Asol_est_LUGLIO = 0
-            st.Append("Asol_est (mese di LUGLIO): nullo per verso ") : st.AppendLine(Finestra.DisperdeVerso)
+            st.Append("Asol_est (mese di LUGLIO): ") : st.AppendLine(disp.OutINV.Asol_est_LUGLIO)
         End If
         st.AppendLine(String.Empty)
 

@@ -58,4 +58,21 @@ Public Class Issue88ATests
         Assert.Equal(0.0, zona.outINV.Hu_Raff_2013)
     End Sub
 
+    ''' <summary>The July summer solar area Asol,est of a window toward outside: Fsol,est 1.2 · Fshob 1 · (1 - Ff 0.25) · 2 m² ·
+    ''' g 0.6 · Fw 1 = 1.08 m².</summary>
+    <Fact> Sub Asol_est_di_luglio_di_una_finestra_verso_esterno()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        ClGlobal.prog = p
+        Dim finestra As New TERMOLOG.Archivi.Elementi.Finestra With {.DisperdeVerso = ClGlobal.VERSO_DaEnumAStringa(ClGlobal.E_VERSO.ESTERNO), .boolNessunaSchermaturaMobile = True}
+        finestra.primoCoeffTrasmSolare.g_gl_n = 0.6
+        Dim disp As New Edificio.clDispersione_11300 With {.Verso = "Esterno", .AreaNetta = 2, .tipoStrutt = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA}
+        disp.OutINV.Fsol_est = 1.2
+        disp.OutINV.Fshob(6) = 1
+        disp.OutINV.Fw(6) = 1
+        disp.OutINV.Ff_2013 = 0.25
+        Involucro(p, d).INVOLUCRO_ApportiSolari_Calcola_Asol_est_LUGLIO(finestra, disp)
+        Assert.Equal(1.08, disp.OutINV.Asol_est_LUGLIO, 4)
+    End Sub
+
 End Class
