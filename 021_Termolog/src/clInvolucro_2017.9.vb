@@ -146,11 +146,11 @@ Partial Public Class clInvolucro_2017
         ' Boundary months get an interpolated outdoor temperature and all other months get the
         ' project value. If both days fall in one month, the first-day interpolation wins.
         For m = 0 To 11
-            If (m + 1) = ZR.outINV.primoGiornoC.Month Then
+            If primoTrovato AndAlso (m + 1) = ZR.outINV.primoGiornoC.Month Then
                 sb_Verifica.AppendLine("- Ricalcolo temperatura media mensile esterna mese PRIMO giorno raffrescamento " & Format$(ZR.outINV.primoGiornoC, "dd/MM/yyyy") & " per la zona: " & ZR.Descrizione)
                 ZR.outINV.Temperatura_MediaMensile_Esterna_C(m) = INVOLUCRO_Temperature_MedieMensili_Esterne(True, ZR.outINV.primoGiornoC)
             Else
-                If (m + 1) = ZR.outINV.ultimoGiornoC.Month Then
+                If secondoTrovato AndAlso (m + 1) = ZR.outINV.ultimoGiornoC.Month Then
                     sb_Verifica.AppendLine("- Ricalcolo temperatura media mensile esterna mese ULTIMO giorno raffrescamento " & Format$(ZR.outINV.ultimoGiornoC, "dd/MM/yyyy") & " per la zona: " & ZR.Descrizione)
                     ZR.outINV.Temperatura_MediaMensile_Esterna_C(m) = INVOLUCRO_Temperature_MedieMensili_Esterne(False, ZR.outINV.ultimoGiornoC)
                 Else
