@@ -256,6 +256,8 @@ Partial Public Class clInvolucro_2017
                 zoneRiscaldate_INV_corrente.coll_OUT_INV_PerOgni_EdificioConfinante_2013.Add(OUT_INV_PerOgni_EdificioConfinante)
             Next
         Next
+        If ZNON_Recuperate_Thread = False Then ThreadZNON.Join()
+        If EdCONF_Recuperate_Thread = False Then ThreadEdCONF.Join()
         valvole = Nothing
         outZNR_Serra = Nothing
         OUT_INV_PerOgni_EdificioConfinante = Nothing
@@ -265,8 +267,7 @@ Partial Public Class clInvolucro_2017
         VolumeLordo = ZoneRiscaldate_INV.VolumeLordo
 
 
-        ' The connections are closed only after the loading threads were joined in the loop
-        ' above.
+        ' The connections are closed only after the loading threads were joined above.
         clHelperDBSqlCE.ChiudiDB(cn_Relazione)
         cn_Relazione = Nothing
 
