@@ -492,12 +492,12 @@ Public Class clInvolucro_Consip
                 sb.AppendLine(MonthName(nMese + 1))
 
                 ' Example: tau 30, gammaH_EFF 0.5, fh 0.5 gives 1 - 3 * 0.5 * 0.5 * 0.5 = 0.625,
-                ' which the clamp below raises to 1. fh = 1 removes the correction term entirely.
+                ' which lies within the limits below. fh = 1 removes the correction term entirely.
                 ZR.outINV_CONSIP.a_star_H(nMese) = 1 - (3 * (15 / ZR.outINV.tau_Risc(nMese)) * ZR.outINV.risultatiH.gammaH_EFF(nMese)) * (1 - ZR.outINV_CONSIP.fh)
 
-                ' Keeps a_star_H within 1 to 3 before it scales the monthly need.
-                If ZR.outINV_CONSIP.a_star_H(nMese) < 1 Then ZR.outINV_CONSIP.a_star_H(nMese) = 1
-                If ZR.outINV_CONSIP.a_star_H(nMese) > 3 Then ZR.outINV_CONSIP.a_star_H(nMese) = 3
+                ' Keeps a_star_H within fh to 1 before it scales the monthly need.
+                If ZR.outINV_CONSIP.a_star_H(nMese) < ZR.outINV_CONSIP.fh Then ZR.outINV_CONSIP.a_star_H(nMese) = ZR.outINV_CONSIP.fh
+                If ZR.outINV_CONSIP.a_star_H(nMese) > 1 Then ZR.outINV_CONSIP.a_star_H(nMese) = 1
 
                 sb.Append("tau: ")
                 sb.AppendLine(ZR.outINV.tau_Risc(nMese))

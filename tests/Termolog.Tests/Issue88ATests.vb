@@ -75,4 +75,20 @@ Public Class Issue88ATests
         Assert.Equal(1.08, disp.OutINV.Asol_est_LUGLIO, 4)
     End Sub
 
+    ''' <summary>The older CONSIP intermittence (fh = weekly hours / 168) lowers the month's need: 84 h a week, tau 30 h and
+    ''' gammaH 0.5 give a*H = 1 - 3 · (15 / 30) · 0.5 · (1 - 0.5) = 0.625 of QH,nd.</summary>
+    <Fact> Sub Consip_intermittenza_riduce_il_fabbisogno_del_mese()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        ClGlobal.prog = p
+        Dim zona As New Edificio.clZonaRiscaldata_11300(p, d) With {.Descrizione = "Scuola", .hSettConsip = 84}
+        zona.outINV.tau_Risc(0) = 30
+        zona.outINV.risultatiH.gammaH_EFF(0) = 0.5
+        zona.outINV.risultatiH.QH_nd(0) = 1000
+        Dim consip As New Termolog.clInvolucro_Consip(New Edificio.Edificio(True), p, d, "")
+        Privato(consip, "INVOLUCRO_Intermittenza_ZR", zona, New StringBuilder)
+        Assert.Equal(0.625, zona.outINV_CONSIP.a_star_H(0), 6)
+        Assert.Equal(625.0, zona.outINV_CONSIP.QHmens(0), 3)
+    End Sub
+
 End Class
