@@ -24,6 +24,7 @@ Public Class clInvolucro_Orario
     Private ThreadZNON As Threading.Thread
     Private EdCONF_Recuperate_Thread As Boolean = False
     Private ThreadEdCONF As Threading.Thread
+    Private ReadOnly LockConnessione As New Object
 
     Public Sub New(_Edificio As Edificio.Edificio,
         _progettoCorrente As Archivi.clProgetto,
@@ -52,8 +53,10 @@ Public Class clInvolucro_Orario
 
         '----------------------------------------------- Recupera dai rispettivi DB 
         RetrieveFromDB_Thread(cnnREL)
-        ' Runs while the loader threads are still working on the same connection.
-        clDati.Aggiorna_ProgettoCorrente_Comune_DatiClimaticiCalcolo(p_Comune, cnnREL, progettoCorrente)
+        ' Runs while the loader threads are still working; use of the shared connection is serialized.
+        SyncLock LockConnessione
+            clDati.Aggiorna_ProgettoCorrente_Comune_DatiClimaticiCalcolo(p_Comune, cnnREL, progettoCorrente)
+        End SyncLock
 
         '----------------------------------------------- Aspetta che il thread di retrieve delle ZR e delle ZNR abbia terminato
         If Not ZR_Recuperate_Thread Then
@@ -187,7 +190,7 @@ Public Class clInvolucro_Orario
         Dim conversione_ggMese_To_ore As Double = 0.0864
 
         If singoloStep Then
-            conversione_ggMese_To_ore = 0.0036
+            conversione_ggMese_To_ore = 0.0864
         End If
 
         For m As Short = 0 To 12 - 1
@@ -632,14 +635,18 @@ EndOf:
         'On Error Resume Next
 
         ZoneNON_e_SerreSolari_INV = New Edificio.clCollezione_ZoneConfinanti(progettoCorrente, folderTemp)
-        ZoneNON_e_SerreSolari_INV.RetrieveFromDB_ZNR_SerreSolari(cnnREL, True, False)
+        SyncLock LockConnessione
+            ZoneNON_e_SerreSolari_INV.RetrieveFromDB_ZNR_SerreSolari(cnnREL, True, False)
+        End SyncLock
         ZNON_Recuperate_Thread = True
     End Sub
     Private Sub RetrieveFromDB_EdCONF_Thread(cnnREL As System.Data.SqlServerCe.SqlCeConnection)
         'On Error Resume Next
 
         EdificiConfinanti_INV = New Edificio.clCollezione_ZoneConfinanti(progettoCorrente, folderTemp)
-        EdificiConfinanti_INV.RetrieveFromDB_SoloEdificiConfinanti(cnnREL, False)
+        SyncLock LockConnessione
+            EdificiConfinanti_INV.RetrieveFromDB_SoloEdificiConfinanti(cnnREL, False)
+        End SyncLock
 
         EdCONF_Recuperate_Thread = True
     End Sub

@@ -91,4 +91,21 @@ Public Class Issue88ATests
         Assert.Equal(625.0, zona.outINV_CONSIP.QHmens(0), 3)
     End Sub
 
+    ''' <summary>The hourly envelope run for one time step gives each month its hour (1/24 of a day) of heating and cooling, as
+    ''' CalcolaTutto sets it: the step's durations are one hour, 0.0036 Ms.</summary>
+    <Fact> Sub Orario_a_passo_singolo_durata_di_un_ora()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        ClGlobal.prog = p
+        For m = 0 To 11
+            p.ggMeseRiscaldamento(m) = If(m = 0, 1 / 24, 0)
+            p.ggMeseRaffrescamento(m) = p.ggMeseRiscaldamento(m)
+        Next
+        Dim orario As New Termolog.clInvolucro_Orario(New Edificio.Edificio(True), p, d, Nothing) With {.singoloStep = True}
+        Privato(orario, "INVOLUCRO_Durate_Riscaldamento_Raffrescamento")
+        Assert.Equal(0.0036, orario.Durata_RISCALDAMENTO(0), 9)
+        Assert.Equal(0.0036, orario.Durata_RAFFRESCAMENTO(0), 9)
+        Assert.Equal(0.0, orario.Durata_RISCALDAMENTO(1))
+    End Sub
+
 End Class
