@@ -29,15 +29,16 @@ Partial Public Class clProgettoDinamicoPerStampa
 
 
 
-        File.Delete(dir_temp & "\PonteTermico_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
+        Array.ForEach(Directory.GetFiles(dir_temp, "PonteTermico_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC), AddressOf File.Delete)
 
 
-        NumPonti = prog.IstanzaProprieta.ContaPonti
+        NumPonti = prog.IstanzaProprieta.ContaPonti_Utilizzati
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
                     With prog.IstanzaProprieta.gb_Strutture(i)
+                        nome_file = ""
                         Dim num As Integer = CInt(.id)
 
                         Dim p As Archivi.Elementi.PonteTermicoPerStampa = New Archivi.Elementi.PonteTermicoPerStampa(num, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, dir_temp)
@@ -54,6 +55,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         ' is kept.
                         p = Nothing
                         If File.Exists(nome_file) Then Strumenti.GestoreTxtControl.AccodaFile(txt, nome_file, CBool(NumPonti = 1))
+                        NumPonti -= 1
 
 
 
@@ -84,13 +86,14 @@ Partial Public Class clProgettoDinamicoPerStampa
         Dim txt As New TXTextControl.TextControl
         txt.CreateControl()
 
-        File.Delete(dir_temp & "\Serramento_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
+        Array.ForEach(Directory.GetFiles(dir_temp, "Serramento_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC), AddressOf File.Delete)
 
         NumFinestre = prog.IstanzaProprieta.ContaFinestre_Utilizzate
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Finestra Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
+                    nome_file = ""
                     Dim p As New Archivi.Elementi.FinestraPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, True, dir_temp)
                     p.stampa(Nothing)
 
@@ -125,7 +128,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         Dim txt As New TXTextControl.TextControl
         txt.CreateControl()
 
-        File.Delete(dir_temp & "\Vetro_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
+        Array.ForEach(Directory.GetFiles(dir_temp, "Vetro_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC), AddressOf File.Delete)
 
         NumVetri = prog.IstanzaProprieta.ContaOpacheVetro_Utilizzate
 
@@ -134,6 +137,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                 If prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
 
                     If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
+                        nome_file = ""
                         Dim p As New Archivi.Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, True, True, dir_temp)
 
                         ' Glass structures print only the stratigraphy, whatever the project's
@@ -177,18 +181,20 @@ Partial Public Class clProgettoDinamicoPerStampa
 
 
         'Pavimenti verso terreno, sezioni e planimetria
-        numStrutture = prog.IstanzaProprieta.ContaStruttureVersoTerreno
+        numStrutture = prog.IstanzaProprieta.ContaPavimentiSuTerreno_Utilizzati
 
-        File.Delete(dir_temp & "\PavimentoSuTerreno_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
+        Array.ForEach(Directory.GetFiles(dir_temp, "PavimentoSuTerreno_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC), AddressOf File.Delete)
 
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
+                    nome_file = ""
                     Dim p As New Archivi.Elementi.PavimentoPerStampa(prog.SoloCERTIFICAZIONE, prog, CStr(prog.IstanzaProprieta.gb_Strutture(i).id), dir_temp)
                     p.Stampa()
                     nome_file = p.NomeFileFinale
                     p = Nothing
                     If File.Exists(nome_file) Then Strumenti.GestoreTxtControl.AccodaFile(txt, nome_file, CBool(numStrutture = 1))
+                    numStrutture -= 1
 
                 End If
             End If
@@ -216,23 +222,32 @@ Partial Public Class clProgettoDinamicoPerStampa
         txt.CreateControl()
 
         'Precalcolate
-        File.Delete(dir_temp & "\Precalcolata_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
+        Array.ForEach(Directory.GetFiles(dir_temp, "Precalcolata_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC), AddressOf File.Delete)
         NumPrecalcolata = prog.IstanzaProprieta.ContaPrecalcolate_Utilizzate
+        ' The opaque structures appended after the precalculated ones are counted too, so only the
+        ' annex's last document gets the last flag.
+        For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
+            With prog.IstanzaProprieta.gb_Strutture(i)
+                If .Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA AndAlso Not .TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE AndAlso .utilizzata Then NumPrecalcolata += 1
+            End With
+        Next
         For i As Integer = 1 To prog.IstanzaProprieta.gb_numStrutture
             If prog.IstanzaProprieta.gb_Strutture(i).Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
                 If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
+                    nome_file = ""
                     Dim p As New Archivi.Elementi.PrecalcolataPerStampa(prog.SoloCERTIFICAZIONE, prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, dir_temp)
 
                     p.Stampa()
                     nome_file = p.NomeFileFinale
                     p = Nothing
                     If File.Exists(nome_file) Then Strumenti.GestoreTxtControl.AccodaFile(txt, nome_file, CBool(NumPrecalcolata = 1))
+                    NumPrecalcolata -= 1
                 End If
             End If
         Next
 
         'Struttura_Verticale_*.doc
-        File.Delete(dir_temp & "\Struttura_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC)
+        Array.ForEach(Directory.GetFiles(dir_temp, "Struttura_*" & Strumenti.GestoreTxtControl.puntoESTENSIONE_DOC), AddressOf File.Delete)
 
         ' If stratigraphy, thermo-hygrometric check and thermal inertia are all off, stratigraphy
         ' is forced on so every structure prints something. The change stays on prog.
@@ -247,6 +262,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                 ' them.
                 If Not prog.IstanzaProprieta.gb_Strutture(i).TipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.E_ELEMENTOTRASPARENTE Then
                     If prog.IstanzaProprieta.gb_Strutture(i).utilizzata Then
+                        nome_file = ""
                         Dim p As New Archivi.Elementi.OpacaPerStampa(prog.IstanzaProprieta.gb_Strutture(i).id, Strumenti.Programma.Nome_dbRelazioneCorrente(dir_temp), prog, True, True, dir_temp)
 
                         ' Each section comes from the project's print options, so every structure
@@ -260,6 +276,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         nome_file = p.NomeFileFinale
                         p = Nothing
                         If File.Exists(nome_file) Then Strumenti.GestoreTxtControl.AccodaFile(txt, nome_file, CBool(NumPrecalcolata = 1))
+                        NumPrecalcolata -= 1
                     End If
                 End If
             End If
@@ -280,9 +297,10 @@ Partial Public Class clProgettoDinamicoPerStampa
     ''' </summary>
     Private Sub testoProgress(ByVal progress As Windows.Forms.ProgressBar, ByVal testo As String)
 
-        Dim Graph As Graphics = progress.CreateGraphics()
+        Using Graph As Graphics = progress.CreateGraphics()
 
         Graph.DrawString(testo, SystemFonts.DefaultFont, Brushes.Black, New PointF(progress.Width / 2 - (Graph.MeasureString(testo, SystemFonts.DefaultFont).Width / 2.0F), progress.Height / 2 - (Graph.MeasureString(testo, SystemFonts.DefaultFont).Height / 2.0F)))
+        End Using
     End Sub
 
     Private Sub eliminaFile(ByVal file As String)
@@ -368,6 +386,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         ' Keeps the document's existing Word compatibility mode when saving.
         documento.SaveOptions.MaintainCompatibilityMode = True
         documento.Save(nomefile)
+        documento.Close()
     End Sub
 
     ''' <summary>
@@ -400,7 +419,7 @@ Partial Public Class clProgettoDinamicoPerStampa
         ' The file name suffix comes from the first visible series in this order: air (3),
         ' operative (1), mean radiant (2), else "pot". Charts exported with different visibilities
         ' therefore get different HTML names.
-        fileGrafico.NomeFile = IO.Path.Combine(ClGlobal.folderTemp, String.Format("RISULTATI_CHART_DIAGRAMMA_ORARIO_{0}.html", IIf(visibilityGrafico(3), "ta", IIf(visibilityGrafico(1), "top", IIf(visibilityGrafico(2), "trm", "pot")))))
+        fileGrafico.NomeFile = IO.Path.Combine(ClGlobal.folderTemp, String.Format("RISULTATI_CHART_DIAGRAMMA_ORARIO_{0}.html", If(visibilityGrafico.Count = 0 OrElse visibilityGrafico(3), "ta", IIf(visibilityGrafico(1), "top", IIf(visibilityGrafico(2), "trm", "pot")))))
 
         fileGrafico.SvuotaGrafico()
         ' Without a schedule there is no simulation to plot, so nothing is exported.
