@@ -1248,6 +1248,7 @@ dopo_vmc:
 
                             Dim RapportoImmag As Integer =
                                 100 * ((0.85 * ((txtdocument.Sections.GetItem().Format.PageSize.Width * 0.0254))) / (imToinst.Width * 0.026458))
+                            imToinst.Dispose()
                             Strumenti.GestoreTxtControl.InserisciImmagine(txtdocument, dictRilievoFotoInv.Keys(Ifoto - 1), True, (RapportoImmag), (RapportoImmag))
                             txtdocument.Selection.Text = Chr(11)
                             txtdocument.Selection.Text = dictRilievoFotoInv.Values(Ifoto - 1)
@@ -1267,6 +1268,7 @@ dopo_vmc:
                             Dim imToinst = Strumenti.Immagini.CaricaImmagine(dictRilievoFotoImp.Keys(Ifoto - 1))
                             Dim RapportoImmag As Integer =
                                 100 * ((0.85 * ((txtdocument.Sections.GetItem().Format.PageSize.Width * 0.0254))) / (imToinst.Width * 0.026458))
+                            imToinst.Dispose()
 
                             Strumenti.GestoreTxtControl.InserisciImmagine(txtdocument, dictRilievoFotoImp.Keys(Ifoto - 1), True, (RapportoImmag), (RapportoImmag))
                             txtdocument.Selection.Text = Chr(11)
@@ -1286,6 +1288,7 @@ dopo_vmc:
                         Dim RapportoImmag As Integer =
                             100 * ((0.85 * ((txtdocument.Sections.GetItem().Format.PageSize.Width * 0.0254))) / (imToinst.Width * 0.026458)) *
                             Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
+                        imToinst.Dispose()
 
                         Strumenti.GestoreTxtControl.InserisciImmagine(txtdocument, nfil, True, (RapportoImmag), (RapportoImmag))
                         ' Each chart image is deleted once inserted, so a later run cannot pick up
@@ -1305,6 +1308,7 @@ dopo_vmc:
                         Dim RapportoImmag As Integer =
                             100 * ((0.4 * ((txtdocument.Sections.GetItem().Format.PageSize.Width * 0.0254))) / (imToinst.Width * 0.026458)) *
                             Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
+                        imToinst.Dispose()
 
                         Strumenti.GestoreTxtControl.InserisciImmagine(txtdocument, nfil, True, (RapportoImmag), (RapportoImmag))
                         eliminaFile(nfil)
@@ -1319,6 +1323,7 @@ dopo_vmc:
                         Dim RapportoImmag As Integer =
                             100 * ((0.4 * ((txtdocument.Sections.GetItem().Format.PageSize.Width * 0.0254))) / (imToinst.Width * 0.026458)) *
                             Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
+                        imToinst.Dispose()
 
                         Strumenti.GestoreTxtControl.InserisciImmagine(txtdocument, nfil, True, (RapportoImmag), (RapportoImmag))
                         eliminaFile(nfil)
@@ -1337,6 +1342,7 @@ dopo_vmc:
                         Dim RapportoImmag As Integer =
                             100 * ((0.85 * ((txtdocument.Sections.GetItem().Format.PageSize.Width * 0.0254))) / (imToinst.Width * 0.026458)) *
                             Strumenti.GestoreTxtControl.MaggiorazioneCaratteri
+                        imToinst.Dispose()
 
                         Strumenti.GestoreTxtControl.InserisciImmagine(txtdocument, nfil, True, (RapportoImmag), (RapportoImmag))
                         eliminaFile(nfil)

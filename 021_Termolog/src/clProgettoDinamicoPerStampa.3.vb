@@ -401,6 +401,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         ' 0.026458 is 2.54 / 96, which turns pixels into centimetres at 96 dpi.
                         ' For example, an image 1000 px wide gives 26.46.
                         Dim l2 As Object = ima1.Width * 0.026458
+                        ima1.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -426,6 +427,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima2.Width * 0.026458
+                        ima2.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -444,6 +446,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima1.Width * 0.026458
+                        ima1.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -461,6 +464,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima3.Width * 0.026458
+                        ima3.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -477,6 +481,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima5.Width * 0.026458
+                        ima5.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -494,6 +499,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima6.Width * 0.026458
+                        ima6.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -511,6 +517,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima7.Width * 0.026458
+                        ima7.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -528,6 +535,7 @@ Partial Public Class clProgettoDinamicoPerStampa
 
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima1.Width * 0.026458
+                        ima1.Dispose()
 
                         'non perfettamente largo pagina ma usato moltiplicatore l'immagine esce piccola
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -544,6 +552,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         Dim ima7 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima7.Width * 0.026458
+                        ima7.Dispose()
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
                         GestoreTxtControl.InserisciImmagine(TX, percorsoGraficoRis, True, l3, l3)
                         eliminaFile(percorsoGraficoRis)
@@ -557,6 +566,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         Dim ima11 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima11.Width * 0.026458
+                        ima11.Dispose()
                         ' The toroid chart uses 0.2 instead of 0.85, so it is scaled to a fifth of
                         ' the page-width basis rather than most of it.
                         Dim l3 As Object = 100 * ((0.2 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
@@ -572,6 +582,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         Dim ima7 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima7.Width * 0.026458
+                        ima7.Dispose()
                         Dim l3 As Object = 100 * ((0.85 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri
                         GestoreTxtControl.InserisciImmagine(TX, percorsoGraficoRis, True, l3, l3)
                         eliminaFile(percorsoGraficoRis)
@@ -585,6 +596,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                         Dim ima11 As System.Drawing.Image = Immagini.CaricaImmagine(percorsoGraficoRis)
                         Dim l1 As Object = TX.Sections.GetItem.Format.PageSize.Width
                         Dim l2 As Object = ima11.Width * 0.026458
+                        ima11.Dispose()
                         ' As for the heating toroid chart, the 0.2 factor makes it far smaller
                         ' than the other charts.
                         Dim l3 As Object = 100 * ((0.2 * (l1 * 0.0254)) / (l2)) * GestoreTxtControl.MaggiorazioneCaratteri

@@ -502,6 +502,7 @@ Partial Public Class clProgettoDinamicoPerStampa
                             ' cm, giving 100 × 0.85 × 21.0 / 26.46 ≈ 67.5%.
                             Dim largPagina = txt.Sections.GetItem.Format.PageSize.Width
                             Dim larghezzaImg = imgLocalizz.Width * 0.026458
+                            imgLocalizz.Dispose()
                             Dim percentuale = 100 * (0.85 * (largPagina * 0.0254) / larghezzaImg)
                             ' The same percentage is used for width and height, keeping the aspect
                             ' ratio.
