@@ -31,10 +31,10 @@ Public Class clRisultatiImportanti_CarichiEstivi
         Return IO.File.Exists(RecuperaNomeXML(FolderTemp))
     End Function
     Sub SalvaXML()
-        On Error Resume Next
         Me.p_nomeFileXML = RecuperaNomeXML(Me.FolderTemp)
         ' This overwrites any earlier results file in the folder.
-        Dim writer As New System.IO.StreamWriter(Me.p_nomeFileXML)
+        Dim memoria As New IO.MemoryStream()
+        Dim writer As New System.IO.StreamWriter(memoria)
         Dim xlwriter As New System.Xml.XmlTextWriter(writer)
 
         Me.WriteXml(xlwriter)
@@ -42,6 +42,13 @@ Public Class clRisultatiImportanti_CarichiEstivi
         ' out first.
         xlwriter.Close()
         writer.Close()
+        Dim fileTemp As String = Me.p_nomeFileXML & ".tmp"
+        IO.File.WriteAllBytes(fileTemp, memoria.ToArray())
+        If IO.File.Exists(Me.p_nomeFileXML) Then
+            IO.File.Replace(fileTemp, Me.p_nomeFileXML, Nothing)
+        Else
+            IO.File.Move(fileTemp, Me.p_nomeFileXML)
+        End If
     End Sub
     Public Sub CaricaDaXML()
         On Error Resume Next
