@@ -42,10 +42,12 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
                 Me.UnitaCalcoloH_CENTRALIZZATA.Qos_POMPE(i) += CT.qgn_amb_spf_h * 3.6 / 12
                 Me.UnitaCalcoloW_CENTRALIZZATA.Qos_POMPE(i) += CT.qgn_amb_spf_w * 3.6 / 12
 
-                ' The gate sums only the heating (e_h) fossil values. The water (e_w) fossil
-                ' values for a month are added only when that heating sum is positive.
+                ' The gate sums the heating (e_h) and the water (e_w) fossil values separately. The
+                ' fossil values for a month are added when either sum is positive.
                 If (CT.risultatiMensili(i).e_h_del_gas_naturale + CT.risultatiMensili(i).e_h_del_gasolio _
-                      + CT.risultatiMensili(i).e_h_del_gpl + CT.risultatiMensili(i).e_h_del_olio) > 0.0# Then
+                      + CT.risultatiMensili(i).e_h_del_gpl + CT.risultatiMensili(i).e_h_del_olio) > 0.0# _
+                   OrElse (CT.risultatiMensili(i).e_w_del_gas_naturale + CT.risultatiMensili(i).e_w_del_gasolio _
+                      + CT.risultatiMensili(i).e_w_del_gpl + CT.risultatiMensili(i).e_w_del_olio) > 0.0# Then
                     UI.out_UnitaCalcoloH_2013.Qdel_i_GAS_NATURALE(i) += CT.risultatiMensili(i).e_h_del_gas_naturale * 3.6
                     UI.out_UnitaCalcoloW_2013.Qdel_i_GAS_NATURALE(i) += CT.risultatiMensili(i).e_w_del_gas_naturale * 3.6
 
@@ -72,9 +74,10 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
                 End If
 
-                ' Biomass values are added only when the heating biomass sum for the month is
-                ' positive. The water biomass values follow the same heating test.
-                If (CT.risultatiMensili(i).e_h_del_biomassa_solida + CT.risultatiMensili(i).e_h_del_biomassa_liquida) > 0.0# Then
+                ' Biomass values are added only when the heating or the water biomass sum for the
+                ' month is positive.
+                If (CT.risultatiMensili(i).e_h_del_biomassa_solida + CT.risultatiMensili(i).e_h_del_biomassa_liquida) > 0.0# _
+                   OrElse (CT.risultatiMensili(i).e_w_del_biomassa_solida + CT.risultatiMensili(i).e_w_del_biomassa_liquida) > 0.0# Then
 
                     UI.out_UnitaCalcoloH_2013.Qdel_i_BIOMASSA_SOLIDA(i) += CT.risultatiMensili(i).e_h_del_biomassa_solida * 3.6
                     UI.out_UnitaCalcoloW_2013.Qdel_i_BIOMASSA_SOLIDA(i) += CT.risultatiMensili(i).e_w_del_biomassa_solida * 3.6
