@@ -6,10 +6,11 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 #Region "CARICA DA CSV"
 
     Private Function CaricaDaCSV_ACS() As Boolean
-        ' Any runtime error is skipped and execution goes on with the next statement, so the
-        ' method reaches the final assignment and returns True even when a read or a lookup
+        ' Any runtime error is recorded and execution goes on with the next statement, so the
+        ' method reaches the final assignment, which returns False when a read or a lookup
         ' failed.
-        On Error Resume Next
+        Dim caricamentoOk As Boolean = True
+        On Error GoTo ErroreCaricamento
         CaricaDaCSV_ACS = False
 
         Dim folderSalvataggio As String = IO.Path.Combine(Strumenti.Programma.Folder_CENED_2_0_logsCopia, "DistAcs")
@@ -310,7 +311,11 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         dt_an_rs_si = Nothing
         dt_an_u_si = Nothing
 
-        CaricaDaCSV_ACS = True
+        CaricaDaCSV_ACS = caricamentoOk
+        Exit Function
+ErroreCaricamento:
+        caricamentoOk = False
+        Resume Next
     End Function
 
     Private Sub CaricaDaReport_Generatori(report As CENED_2_0_Report.report)
