@@ -138,12 +138,17 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
 
         ' StreamWriter overwrites any existing file with this name.
         Dim objStreamWriter As New IO.StreamWriter(p_nomeFileXML)
+        Dim errore As Exception = If(Err.Number <> 0, Err.GetException(), Nothing)
         Dim x As New Xml.XmlTextWriter(objStreamWriter)
         WriteXml(x)
         ' The XML writer is closed first so its buffered output reaches the stream before the
         ' stream is closed.
         x.Close()
         objStreamWriter.Close()
+        If errore IsNot Nothing Then
+            On Error GoTo 0
+            Throw errore
+        End If
 
     End Sub
     Public Sub SalvaXML_Cened()
@@ -175,7 +180,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         ReadXml(x)
         x.Close()
         objStreamReader.Close()
-        CaricaDaXML = True
+        CaricaDaXML = (Err.Number = 0)
 
     End Function
     ''' <summary>
@@ -198,7 +203,7 @@ Partial Public Class clSalvataggio_DettagliImpianto_2013
         ReadXml(x)
         x.Close()
         objStreamReader.Close()
-        CaricaDaXMLDiagnosi = True
+        CaricaDaXMLDiagnosi = (Err.Number = 0)
 
     End Function
 
