@@ -139,20 +139,22 @@ Public Class clSalvataggio_Involucro_2013
         outINV_EdificiConfinanti = istanzaINVOLUCRO.EdificiConfinanti_INV
     End Sub
     ''' <summary>
-    ''' Errors are ignored, so the caller gets no signal when writing fails.
+    ''' An error opening or closing the file is raised to the caller.
     ''' </summary>
     Public Sub SalvaXML()
-        On Error Resume Next
         p_nomeFileXML = RecuperaNomeXML(QuantoCalcolo, CosaCalcolo, ComeCalcoloInvolucro, FolderTemp, GUID, StoCalcolandoConComuneTORINO_Legge192, StoCalcolandoConComuneTRENTO_Legge192, StoCalcolandoScenarioMigliorato, StoCalcolandoDiagnosi, GUID_SCENARIO, Tailored2)
 
         Dim xtwFile As New System.IO.StreamWriter(p_nomeFileXML)
-        Dim xtw As New System.Xml.XmlTextWriter(xtwFile)
+        Try
+            Dim xtw As New System.Xml.XmlTextWriter(xtwFile)
 
-        WriteXml(xtw)
-        ' The XML writer is closed before the stream so that its buffered output is written
-        ' first.
-        xtw.Close()
-        xtwFile.Close()
+            WriteXml(xtw)
+            ' The XML writer is closed before the stream so that its buffered output is written
+            ' first.
+            xtw.Close()
+        Finally
+            xtwFile.Close()
+        End Try
     End Sub
 
     ''' <summary>
