@@ -53,21 +53,23 @@ Public Class clSalvataggio_Progetto_H
     End Function
 
     Public Sub SalvaXML()
-        On Error Resume Next
 
         ' Save and load must build the name from the same QuantoCalcolo, FolderTemp and GUID, or
         ' the load will not find the saved file.
         p_nomeFileXML = RecuperaNomeXML(QuantoCalcolo, FolderTemp, GUID)
 
         Dim streamWriter As New IO.StreamWriter(p_nomeFileXML)
-        Dim xmlWriter As System.Xml.XmlTextWriter = New System.Xml.XmlTextWriter(streamWriter)
+        Try
+            Dim xmlWriter As System.Xml.XmlTextWriter = New System.Xml.XmlTextWriter(streamWriter)
 
-        Me.WriteXml(xmlWriter)
+            Me.WriteXml(xmlWriter)
 
-        ' The XML writer is closed first so its buffered output reaches the stream before the
-        ' stream closes.
-        xmlWriter.Close()
-        streamWriter.Close()
+            ' The XML writer is closed first so its buffered output reaches the stream before the
+            ' stream closes.
+            xmlWriter.Close()
+        Finally
+            streamWriter.Close()
+        End Try
 
     End Sub
 
