@@ -42,16 +42,20 @@ Partial Public Class clStampaAsseverazione
 		docAse.MailMerge.MappedFields.Clear()
 		Dim params As New List(Of String)
 		Dim values As New List(Of String)
+		Dim valDeltaEP As String = ""
+		valDeltaEP = pScenarioSelezionatoDallUtente.RisparmioSemplificato(ClGlobal.edificio.GUID)(0)
 		params.Add("DeltaEP")
 		' In the building entry, index 0 is DeltaEP and index 2 is the plant saving.
-		values.Add(pScenarioSelezionatoDallUtente.RisparmioSemplificato(ClGlobal.edificio.GUID)(0))
+		values.Add(valDeltaEP)
 		params.Add("PTotAnte")
 		' These fields are set to "-" because this path does not compute them.
 		values.Add("-")
 		params.Add("NumGen")
 		values.Add("-")
+		Dim valRisparmioTotImpianto As String = ""
+		valRisparmioTotImpianto = pScenarioSelezionatoDallUtente.RisparmioSemplificato(ClGlobal.edificio.GUID)(2)
 		params.Add("RisparmioTotImpianto")
-		values.Add(pScenarioSelezionatoDallUtente.RisparmioSemplificato(ClGlobal.edificio.GUID)(2))
+		values.Add(valRisparmioTotImpianto)
 		params.Add("NumGen")
 		values.Add(progettoIntervento.InterventiProgetto.NumeroColonnine.ToString)
 		docAse.MailMerge.Execute(params.ToArray(), values.ToArray())
@@ -115,6 +119,7 @@ Partial Public Class clStampaAsseverazione
 		Dim docUnito As New WordDocument(nomeFileDocUnitoTemp)
 		GestoreSyncfusion.rimuoviTuttiICampi(docUnito)
 		docUnito.Save(nomeFileDocUnitoTemp)
+		docUnito.Close()
 		If statoMessaggio Then
 			File.Copy(nomeFileDocUnitoTemp, NomeFileOutput, True)
 			Return NomeFileOutput
