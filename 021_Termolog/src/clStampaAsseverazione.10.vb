@@ -1028,9 +1028,9 @@ finito:
                 wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
             End If
 
-            ' The cogenerator table is filled only with two or more units. With one or none, the
+            ' The cogenerator table is filled when there is at least one unit. With none, the
             ' region is removed.
-            If tmpcogen.Count > 1 Then
+            If tmpcogen.Count > 0 Then
                 ds = New System.Data.DataSet()
                 ds.Tables.Add("cogen")
                 ds.Tables("cogen").Columns.Add("TipoSostituito", GetType(System.String))

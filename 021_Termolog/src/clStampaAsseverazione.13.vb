@@ -1300,7 +1300,7 @@ Partial Public Class clStampaAsseverazione
                 wordDoc.MailMerge.ExecuteNestedGroup(dt, nomegroup)
             End If
 
-            If listacogeneratori IsNot Nothing AndAlso listacogeneratori.Count > 1 Then
+            If listacogeneratori IsNot Nothing AndAlso listacogeneratori.Count > 0 Then
                 dt = New DataSet
                 dt.Tables.Add("cogen")
                 dt.Tables("cogen").Columns.Add("TipoSostituito", GetType(String))
