@@ -53,7 +53,7 @@ Partial Public Class clStampaAsseverazione
         Dim cert As New TERMOLOG.Archivi.Risultati.Stampa.clCertificazionePerStampa("", foldertemp, CStr(p_ed.GUID), False, False, False, False, "", cosaCalcolo)
 
         Dim wordDocument As New WordDocument()
-        wordDocument.Open(fileName, Syncfusion.DocIO.FormatType.Doc)
+        wordDocument.Open(fileName, Syncfusion.DocIO.FormatType.Docx)
         ' An empty group region is removed, e.g. the generator table when no generator serves
         ' heating. Fields with no matching column are cleared.
         wordDocument.MailMerge.RemoveEmptyGroup = True
