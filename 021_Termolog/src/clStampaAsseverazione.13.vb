@@ -77,11 +77,11 @@ Partial Public Class clStampaAsseverazione
                 istDet = BonusFiscali.clIstanzaDetrazioni.DeSerialize("")
             End If
 
-            ' With nothing stored, a default instance is created and saved under the empty key, so
-            ' later reads find it.
+            ' With nothing stored, a default instance is created and saved under the key it was
+            ' read from, so later reads find it.
             If istDet Is Nothing Then
                 istDet = New BonusFiscali.clIstanzaDetrazioni(True)
-                istDet.Serialize("")
+                istDet.Serialize(If(pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.PROGETTO OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus, pScenarioSelezionatoDallUtente.GUID, ""))
             Else
             End If
         End If

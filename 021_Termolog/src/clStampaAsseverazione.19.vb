@@ -64,12 +64,11 @@ Partial Public Class clStampaAsseverazione
                 detrazioni = Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("")
             End If
 
-            ' When nothing can be read, a default instance is created and saved under the empty
-            ' key. This happens for a superbonus scenario too, so its own GUID entry stays absent,
-            ' and later non-superbonus calls find the saved default.
+            ' When nothing can be read, a default instance is created and saved under the key it
+            ' was read from, so the shared entry of the other types is not overwritten.
             If detrazioni Is Nothing Then
                 detrazioni = New Termolog.BonusFiscali.clIstanzaDetrazioni(True)
-                detrazioni.Serialize("")
+                detrazioni.Serialize(If(pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus OrElse pScenarioSelezionatoDallUtente.TipoDiIntervento = Termolog.Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO, pScenarioSelezionatoDallUtente.GUID, ""))
             End If
         End If
 

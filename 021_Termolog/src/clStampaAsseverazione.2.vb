@@ -43,10 +43,10 @@ Partial Public Class clStampaAsseverazione
                             colFinestre.RetrieveFromDB(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), p_prog, Archivi.Elementi.clCollezioneFinestre.E_ORDINA.Descrizione_asc, "", False, False)
 
                             For Each w In colFinestre
-                                ' Dictionary.Add throws if a window name is already present. This
+                                ' A window name already present takes the later characteristic. This
                                 ' happens when two shading replacements, or two windows with the
                                 ' same name, reach the grid.
-                                grigliaValori.Add(w.Nome, caratteristica)
+                                grigliaValori(w.Nome) = caratteristica
                             Next
 
                         ElseIf pScenari(i).Sostituzioni(j).EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Selezione Then
@@ -54,7 +54,7 @@ Partial Public Class clStampaAsseverazione
                             For Each s In pScenari(i).Sostituzioni(j).Estensione
                                 Dim elemento As New Archivi.Elementi.Finestra(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), p_prog, foldertemp)
                                 elemento.RetrieveFromGUID(Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), s, Nothing)
-                                grigliaValori.Add(elemento.Nome, caratteristica)
+                                grigliaValori(elemento.Nome) = caratteristica
                             Next
 
                         End If
@@ -155,7 +155,7 @@ Partial Public Class clStampaAsseverazione
                 ' away.
                 If registroDetrazioni Is Nothing Then
                     registroDetrazioni = New BonusFiscali.clIstanzaDetrazioni(True)
-                    registroDetrazioni.Serialize("")
+                    registroDetrazioni.Serialize(If(s.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO OrElse s.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus, s.GUID, ""))
                 End If
             End If
 
@@ -198,7 +198,7 @@ Partial Public Class clStampaAsseverazione
                         If el.testoSchermatureMobili <> "" Then
                             ' The window's stored shading text is a semicolon-separated list.
                             ' Fields 0, 1 and 3 are always read, and 11 and 12 only when more than
-                            ' eleven fields are present. Otherwise colour and transparency stay 0.
+                            ' twelve fields are present. Otherwise colour and transparency stay 0.
                             ' A non-numeric field throws when it is converted to Integer.
                             Dim v = Split(el.testoSchermatureMobili, ";")
                             Dim ts As Integer = v(0)
@@ -206,7 +206,7 @@ Partial Public Class clStampaAsseverazione
                             Dim pc As Integer = v(3)
                             Dim sc As Integer
                             Dim tr As Integer
-                            If v.Length > 11 Then
+                            If v.Length > 12 Then
                                 sc = v(11)
                                 tr = v(12)
                             End If
@@ -355,9 +355,9 @@ Partial Public Class clStampaAsseverazione
                     End If
                 Next
 
-                ' Only the first scenario that is calculated in SuperBonus and has one of these
-                ' types is processed. This holds even when it yields no condensing boiler.
-                Exit For
+                ' Processing stops after the first scenario that is calculated in SuperBonus, has
+                ' one of these types and yields a condensing boiler.
+                If ListaFilePerSeSTESSA.Count > 0 Then Exit For
 
             End If
         Next
@@ -383,6 +383,7 @@ Partial Public Class clStampaAsseverazione
         End If
 
         wordDocumentDef.Save(TemplateLavoro)
+        wordDocumentDef.Close()
 
     End Sub
 

@@ -163,8 +163,8 @@ Partial Public Class clStampaAsseverazione
                 Next
 
 
-                ' Only the first qualifying scenario is printed; any later ones are ignored.
-                Exit For
+                ' Processing stops after the first qualifying scenario that yields a biomass boiler.
+                If FileDaAccodare.Count > 0 Then Exit For
             End If
         Next
 
@@ -193,6 +193,7 @@ Partial Public Class clStampaAsseverazione
         ' The result is saved in every case: either the joined attestations or the explanatory
         ' message.
         FinaleDoc.Save(TemplateLavoro)
+        FinaleDoc.Close()
 
 
     End Sub
@@ -378,7 +379,7 @@ Partial Public Class clStampaAsseverazione
         aux = New DictionaryEntry("PDC", String.Empty) : arr_dataTables.Add(aux)
 
         ' Scenario selection follows the same rule as the biomass attestation: the first
-        ' qualifying scenario only, with NUOVO_EDIFICIO accepted regardless of calculation.
+        ' qualifying scenario that has one, with NUOVO_EDIFICIO accepted regardless of calculation.
         For idxScen = 0 To pScenari.Count - 1
             If pScenari(idxScen).CalcolatoInSuperBonus _
             AndAlso (pScenari(idxScen).TipoDiIntervento <> Scenario.E_TIPO_REN.COLLETTIVO_PROGETTISTA _
@@ -429,8 +430,8 @@ Partial Public Class clStampaAsseverazione
                 Next
 
 
-                ' Only the first qualifying scenario contributes heat pumps.
-                Exit For
+                ' Processing stops after the first qualifying scenario that yields a heat pump.
+                If ds.Tables("PDC").Rows.Count > 0 Then Exit For
             End If
         Next
 
