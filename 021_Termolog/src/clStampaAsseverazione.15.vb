@@ -1471,8 +1471,6 @@ Partial Public Class clStampaAsseverazione
                 End If
             End If
 
-            listaerrorinomi.Clear()
-
             If sostituzione.Tipo = Archivi.Certificazione.Sostituzione.E_TIPO_SOSTITUZIONES.confermainvariato _
                     AndAlso sostituzione.isSolareFotovoltaico Then
 

@@ -194,11 +194,11 @@ Partial Public Class clStampaAsseverazione
                         If rc.TipoDiIntervento <> Scenario.E_TIPO_REN.REN1 Then
                             For Each s In rc.Sostituzioni
                                 If Sostituzione.GUID = s.GUID Then
-                                    ' Assigns rather than adds: when several matching scenarios
-                                    ' hold a value for this unit, the last one visited wins, and a
+                                    ' Adds rather than assigns: when several matching scenarios
+                                    ' hold a value for this unit, their values are summed, and a
                                     ' scenario with no entry for the unit leaves risparmio as it
                                     ' was.
-                                    If Not IsNothing(rc.risparmioEPUI) AndAlso rc.risparmioEPUI.ContainsKey(ui.GUID) Then risparmio = rc.risparmioEPUI(ui.GUID)
+                                    If Not IsNothing(rc.risparmioEPUI) AndAlso rc.risparmioEPUI.ContainsKey(ui.GUID) Then risparmio = risparmio + rc.risparmioEPUI(ui.GUID)
                                     ' The scenario is marked as done even when it had no value for
                                     ' this unit, so later calls that share the same list skip it.
                                     scenFatti.Add(rc.GUID)

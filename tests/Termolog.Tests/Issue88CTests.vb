@@ -1,0 +1,47 @@
+Imports System.IO
+Imports System.Reflection
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Certificazione
+Imports Xunit
+
+' Issue 88 (C): the prints of the Superbonus statements and of the Consip diagnosis.
+Public Class Issue88CTests
+
+    Private Shared Function Cartella() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "i88c_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        ClGlobal.prog = New clProgetto
+        ClGlobal.folderTemp = d
+        ClGlobal.edificio = New Edificio.Edificio(True)
+        Return d
+    End Function
+
+    <Fact> Sub Risparmio_per_unita_somma_gli_scenari_di_piu_sostituzioni()
+        Dim d = Cartella()
+        Dim ui = ClGlobal.edificio.UnitàImmobiliari(0)
+        Dim collettivo As New Scenario("C", d) With {.TipoDiIntervento = Scenario.E_TIPO_REN.COLLETTIVO}
+        collettivo.Sostituzioni.Add(New Sostituzione With {.GUID = "A"})
+        collettivo.Sostituzioni.Add(New Sostituzione With {.GUID = "B"})
+        Dim x As New Scenario("X", d) With {.TipoDiIntervento = Scenario.E_TIPO_REN.REN3}
+        x.Sostituzioni.Add(New Sostituzione With {.GUID = "A"})
+        x.risparmioEPUI.Add(ui.GUID, 100)
+        Dim y As New Scenario("Y", d) With {.TipoDiIntervento = Scenario.E_TIPO_REN.REN3}
+        y.Sostituzioni.Add(New Sostituzione With {.GUID = "B"})
+        y.risparmioEPUI.Add(ui.GUID, 50)
+        Dim scenari As New Scenari(ui.GUID, d) From {collettivo, x, y}
+        scenari.Salva(True)
+
+        ' the statement's print reads the scenarios saved for the unit and, per replacement, the unit's saving
+        Dim stampa As New Termolog.clStampaAsseverazione
+        Dim dammiRisparmio = GetType(Termolog.clStampaAsseverazione).GetMethod("dammiRisparmio", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing,
+            {GetType(Scenario), GetType(Edificio.UnitàImmobiliare), GetType(Sostituzione), GetType(List(Of String)).MakeByRefType(), GetType(Double).MakeByRefType()}, Nothing)
+        Dim argomenti As Object() = {collettivo, ui, collettivo.Sostituzioni(0), New List(Of String), 0.0}
+        dammiRisparmio.Invoke(stampa, argomenti)
+        argomenti(2) = collettivo.Sostituzioni(1)
+        dammiRisparmio.Invoke(stampa, argomenti)
+
+        ' 100 from the scenario of A plus 50 from the scenario of B
+        Assert.Equal(150.0, CDbl(argomenti(4)), 3)
+    End Sub
+
+End Class
