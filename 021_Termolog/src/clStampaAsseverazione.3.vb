@@ -392,6 +392,7 @@ Partial Public Class clStampaAsseverazione
                     AndAlso pScenari(idxScen).Sostituzioni(idxSostituzioni).GUIDCentraleNuova <> "" Then
 
                         Dim CentraleUsata As cl_CentraleTermica = p_ed.CentraliTermiche.Find(pScenari(idxScen).Sostituzioni(idxSostituzioni).GUIDCentraleNuova)
+                        If IsNothing(CentraleUsata.generatori_XML) Then Continue For
 
                         For idxgen = 0 To CentraleUsata.generatori_XML.Count - 1
                             ' Both electric and gas heat pumps are listed.
