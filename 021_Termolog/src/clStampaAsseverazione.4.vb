@@ -19,6 +19,7 @@ Partial Public Class clStampaAsseverazione
 
         Dim document As New WordDocument()
         document.Open(TemplateLavoro, FormatType.Doc)
+        Try
         ' RemoveEmptyGroup drops a group region that has no rows, so a certificate with no
         ' qualifying generators or structures loses that table instead of showing an empty one.
         ' ClearFields removes merge fields that are left without data.
@@ -169,7 +170,9 @@ Partial Public Class clStampaAsseverazione
         ' the working file.
         GestoreSyncfusion.ApplicaStile(document)
         document.Save(TemplateLavoro)
-        document.Close()
+        Finally
+            document.Close()
+        End Try
     End Sub
 
     ''' <summary>
