@@ -233,6 +233,7 @@ Partial Public Class clStampaAsseverazione
 
             ' Style is applied only to the merged template, not to the single-notice document.
             Strumenti.GestoreSyncfusion.ApplicaStile(wordDocument)
+            If m_image IsNot Nothing Then m_image.Dispose()
 
         End If
 
@@ -344,6 +345,7 @@ Partial Public Class clStampaAsseverazione
 
                                     wordDocument.Save(TemplateLavoro2)
                                     wordDocument.Close()
+                                    If m_image IsNot Nothing Then m_image.Dispose()
 
                                     ' The path is recorded even if saving failed. Existence is
                                     ' checked again before appending.

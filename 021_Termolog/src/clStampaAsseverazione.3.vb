@@ -155,6 +155,7 @@ Partial Public Class clStampaAsseverazione
                                 ' The document is closed after saving so the file can be read
                                 ' again by path when the final document is assembled.
                                 templateMerge.Close()
+                                If imgTimbro IsNot Nothing Then imgTimbro.Dispose()
 
                                 FileDaAccodare.Add(template_OK)
                             End If
@@ -283,6 +284,7 @@ Partial Public Class clStampaAsseverazione
         'salva il template
         templateMerge.Save(TemplateLavoro)
         templateMerge.Close()
+        If imgTimbro IsNot Nothing Then imgTimbro.Dispose()
     End Sub
 
 
@@ -446,6 +448,7 @@ Partial Public Class clStampaAsseverazione
         'salva il template
         templateMerge.Save(TemplateLavoro)
         templateMerge.Close()
+        If imgTimbro IsNot Nothing Then imgTimbro.Dispose()
     End Sub
 
 End Class

@@ -170,6 +170,7 @@ Partial Public Class clStampaAsseverazione
         ' the working file.
         GestoreSyncfusion.ApplicaStile(document)
         document.Save(TemplateLavoro)
+        If ImmaginePersonale IsNot Nothing Then ImmaginePersonale.Dispose()
         Finally
             document.Close()
         End Try
@@ -228,6 +229,7 @@ Partial Public Class clStampaAsseverazione
         GestoreSyncfusion.ApplicaStile(document)
         document.Save(TemplateLavoro)
         document.Close()
+        If ImmaginePersonale IsNot Nothing Then ImmaginePersonale.Dispose()
     End Sub
     ''' <summary>
     ''' Same header-only merge as Stampa_Microcogenerazione, on the BACS template.
@@ -283,6 +285,7 @@ Partial Public Class clStampaAsseverazione
         GestoreSyncfusion.ApplicaStile(document)
         document.Save(TemplateLavoro)
         document.Close()
+        If ImmaginePersonale IsNot Nothing Then ImmaginePersonale.Dispose()
     End Sub
 
 
@@ -368,6 +371,7 @@ Partial Public Class clStampaAsseverazione
         GestoreSyncfusion.ApplicaStile(document)
         document.Save(TemplateLavoro)
         document.Close()
+        If ImmaginePersonale IsNot Nothing Then ImmaginePersonale.Dispose()
     End Sub
     ''' <summary>
     ''' Maps the structure type to its label for the TipoED_U column. Any value not listed returns

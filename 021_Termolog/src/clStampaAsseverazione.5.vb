@@ -111,6 +111,7 @@ Partial Public Class clStampaAsseverazione
         ' The merged document is saved over the working copy it was opened from.
         wordDocument.Save(TemplateLavoro)
         wordDocument.Close()
+        If ilLogo IsNot Nothing Then ilLogo.Dispose()
     End Sub
     ''' <summary>
     ''' Fills the Asseverazione_fotovoltaico template with the same designer, client and building
@@ -164,6 +165,7 @@ Partial Public Class clStampaAsseverazione
 
         wordDocument.Save(TemplateLavoro)
         wordDocument.Close()
+        If ilLogo IsNot Nothing Then ilLogo.Dispose()
     End Sub
     ''' <summary>
     ''' Fills the Asseverazione_Prezzi template with the common fields plus the cost, the type of
@@ -242,5 +244,6 @@ Partial Public Class clStampaAsseverazione
 
         wordDocument.Save(TemplateLavoro)
         wordDocument.Close()
+        If ilLogo IsNot Nothing Then ilLogo.Dispose()
     End Sub
 End Class

@@ -182,6 +182,7 @@ Partial Public Class clStampaAsseverazione
 
         wx.Save(TemplateLavoro)
         wx.Close()
+        If im IsNot Nothing Then im.Dispose()
     End Sub
 
     ''' <summary>
@@ -282,6 +283,7 @@ Partial Public Class clStampaAsseverazione
 
         wx.Save(TemplateLavoro)
         wx.Close()
+        If im IsNot Nothing Then im.Dispose()
     End Sub
     ''' <summary>
     ''' Same layout as Stampa_CoibentazioneStrutture, listing window elements instead.
@@ -382,6 +384,7 @@ Partial Public Class clStampaAsseverazione
 
         wx.Save(TemplateLavoro)
         wx.Close()
+        If im IsNot Nothing Then im.Dispose()
     End Sub
 
 End Class
