@@ -75,6 +75,7 @@ Partial Public Class clStampaAsseverazione
                     'controllo che serva zona riscaldata
                     For Each rrW As Archivi.cl_Ramificazione_W In zr.Get_Ramificazioni_W_Attive("STATODIFATTO")
                         If rrW.boolAttiva_2013 AndAlso rrW.GUID_SI = ccH.GUID_SI_W Then 'il boiler è collegato alla ramificazione
+                            presenzaACS = True
 
                             'controllo se è sostituita la caldaia e lo scaldacqua
                             For ZZ As Integer = 0 To ccH.generatori_XML.Count - 1
