@@ -792,7 +792,8 @@ Public Class clStampaBACS
 
         ' The image is resized to 400 before the merge, so the template field gets a consistent
         ' size.
-        imgEfficienza = Immagini.Ridimensiona(Immagini.CaricaImmagine(fileTabelle), 400)
+        Dim imgOriginale As Drawing.Image = Immagini.CaricaImmagine(fileTabelle)
+        imgEfficienza = Immagini.Ridimensiona(imgOriginale, 400)
 
         LstStrutture.Clear()
         currentEntry = New DictionaryEntry("gBACS", String.Empty)
@@ -800,6 +801,8 @@ Public Class clStampaBACS
 
         dtsStrutture.Tables("gBACS").Rows.Add(imgEfficienza)
         doc.MailMerge.ExecuteNestedGroup(dtsStrutture, LstStrutture)
+        imgEfficienza.Dispose()
+        If imgOriginale IsNot imgEfficienza Then imgOriginale.Dispose()
 
         dtsStrutture = New DataSet
         dtsStrutture.Tables.Add("capAsseverazione")
