@@ -2138,11 +2138,11 @@ Public Class clStampaCAM
 
                     Dim riga As New List(Of String)
                     riga.AddRange({elemento.Nome, elemento.Descrizione})
-                    ' Row values bind by position: name, description, the values tagged 6|21|,
-                    ' then those tagged 12|21|, then the verdict. The table has 17 columns, so
+                    ' Row values bind by position: name, description, the values tagged 12|21|,
+                    ' then those tagged 6|21|, then the verdict. The table has 17 columns, so
                     ' each tag set must supply seven values for the verdict to land in Ver_GGLsh.
-                    riga.AddRange(From k In elemento.ElementiVerificati Where k.Tag.StartsWith("6|21|") Select k.Valore.ToString("N1"))
                     riga.AddRange(From k In elemento.ElementiVerificati Where k.Tag.StartsWith("12|21|") Select k.Valore.ToString("N1"))
+                    riga.AddRange(From k In elemento.ElementiVerificati Where k.Tag.StartsWith("6|21|") Select k.Valore.ToString("N1"))
                     riga.Add(IIf(elemento.Verificata, My.Resources.SI, My.Resources.NO))
 
                     data.Tables("Ver_GGLsh").Rows.Add(riga.ToArray)
@@ -2358,7 +2358,7 @@ Public Class clStampaCAM
                 Dim catcam As TERMOLOG.Archivi.Elementi.Materiale.CATEGORIA_CAM = CType(CInt(sub_el(0)), TERMOLOG.Archivi.Elementi.Materiale.CATEGORIA_CAM)
 
                 Dim categoria As String = TERMOLOG.Archivi.Elementi.Materiale.CategoriaCAM_ToString(catcam)
-                data.Tables("PercCompEdilizi").Rows.Add({elem.Nome, categoria, elem.Limite.ToString("N1"), elem.Valore.ToString("N1"), elem.Verificato_ToString})
+                data.Tables("PercCompEdilizi").Rows.Add({elem.Nome, categoria, elem.Valore.ToString("N1"), elem.Limite.ToString("N1"), elem.Verificato_ToString})
             Next
         End If
 
