@@ -903,16 +903,16 @@ Public Class clStampaDiagnosiConsip
         'INV
         ClGlobal.OutputXML_INVOLUCRO_ParametriDefault(COSA_CALCOLO_INV, QUANTO_CALCOLO_INV, COME_CALCOLO_INV)
         DettagliInvolucro = New clSalvataggio_Involucro_2013(COSA_CALCOLO_INV, QUANTO_CALCOLO_INV, COME_CALCOLO_INV, p_ed, p_prog, foldertemp, "", False, False, String.Empty, False)
-        ' The envelope and system results are read back from their saved XML; a failure leaves the
-        ' object without data and is skipped by Resume Next.
-        DettagliInvolucro.CaricaDaXML()
+        ' The envelope and system results are read back from their saved XML; a failure sets the
+        ' object back to Nothing, so no results pages are printed.
+        If Not DettagliInvolucro.CaricaDaXML() Then DettagliInvolucro = Nothing
 
         Dim COSA_CALCOLO_IMP As ClGlobal.E_COSA_CALCOLO
         'IMP
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(COSA_CALCOLO_IMP)
 
         DettagliImpianto = New clSalvataggio_DettagliImpianto_2013(COSA_CALCOLO_IMP, False, False, String.Empty, p_ed, p_prog, foldertemp, False)
-        DettagliImpianto.CaricaDaXML()
+        If Not DettagliImpianto.CaricaDaXML() Then DettagliImpianto = Nothing
 
     End Sub
 

@@ -44,4 +44,13 @@ Public Class Issue88CTests
         Assert.Equal(150.0, CDbl(argomenti(4)), 3)
     End Sub
 
+    <Fact> Sub Diagnosi_Consip_senza_risultati_salvati_non_stampa_pagine_di_risultati()
+        Cartella()
+        Dim stampa As New Termolog.clStampaDiagnosiConsip
+        Dim tipo = GetType(Termolog.clStampaDiagnosiConsip)
+        tipo.GetMethod("CaricaDati", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(stampa, Nothing)
+        Dim pagine = CType(tipo.GetMethod("StampaRisultati", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(stampa, Nothing), List(Of String))
+        Assert.Empty(pagine)
+    End Sub
+
 End Class
