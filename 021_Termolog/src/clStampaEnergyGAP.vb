@@ -221,7 +221,7 @@ Public Class clStampaEnergyGAP
             listaCategorieCombustibili.Add(clCombustibile.E_CATEGORIA.Energia_elettrica)
             listaCO2Relative_a_1_kWh.Add(0.46)
             listaPciRispettoAKWh.Add(1.0) 'energy gap lo usa direttamente in kWh
-            listaUdMpcI.Add("kWh")
+            listaUdMpcI.Add("kWh/kWh")
         End If
 
         'calcolo del confronto teorico -reale 
@@ -327,10 +327,10 @@ Public Class clStampaEnergyGAP
 
             If valoreTeorico = 0 Then Continue For
 
-            ' Real emissions start from ConsumoTotale, unlike the consumption table, which uses
-            ' consumoMedioAnnuo. The value is then multiplied by the PCI and by the kg/kWh CO2
+            ' Real emissions start from consumoMedioAnnuo, like the consumption table. The value
+            ' is then multiplied by the PCI and by the kg/kWh CO2
             ' factor.
-            Dim valoreReale As Double = ClGlobal.edificio.GetBolletta(combustibile, guidUI).ConsumoTotale * listaPciRispettoAKWh(idx) * listaCO2Relative_a_1_kWh(idx)
+            Dim valoreReale As Double = ClGlobal.edificio.GetBolletta(combustibile, guidUI).consumoMedioAnnuo * listaPciRispettoAKWh(idx) * listaCO2Relative_a_1_kWh(idx)
             If valoreReale = 0 Then
                 valoreReale = valoreTeorico
             End If
