@@ -10,7 +10,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
     Public Sub StampaMassimali(ByVal scenario As Certificazione.Scenario, ByVal tipoBonus As TERMOLOG.Archivi.BonusFiscali.clSingoloBonus.E_TIPO_BONUS, Optional ByRef NomeFileStampato As String = "", Optional ByRef status As frmStatus = Nothing)
         ' Any failing step is skipped and execution continues, so a missing template or a failed
-        ' save ends with no output and no error raised to the caller.
+        ' save raises no error to the caller; NomeFileStampato is then returned empty.
         On Error Resume Next
 
         If Not IsNothing(status) Then status.Maximum = 2
@@ -56,6 +56,7 @@ Partial Public Class clStampaInterventoSuperbonus
         If IO.File.Exists(NomeFileStampato) Then IO.File.Delete(NomeFileStampato)
 
         WordDocument.Save(NomeFileStampato)
+        If listaFileDaMergiare.Count = 0 OrElse Not IO.File.Exists(NomeFileStampato) Then NomeFileStampato = ""
 
         If Not IsNothing(status) Then
             status.Avanza(1)
