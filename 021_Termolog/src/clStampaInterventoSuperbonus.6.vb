@@ -25,12 +25,13 @@ Partial Public Class clStampaInterventoSuperbonus
     ''' so the file at template is overwritten twice.
     ''' </summary>
     Private Sub stampaTempoRitornoSemplice(ByVal template As String, pScenarioSelezionatoDallUtente As Scenario, capitolo As String)
-        ' With On Error Resume Next, any failing statement is skipped and execution continues with
-        ' the next line. A missing value or image only leaves its part of the report empty and
-        ' never stops the method.
-        On Error Resume Next
         Dim wordDocument As New WordDocument
         wordDocument.Open(template, FormatType.Automatic)
+        ' With On Error Resume Next, any failing statement is skipped and execution continues with
+        ' the next line. A missing value or image only leaves its part of the report empty, while
+        ' a failed merge is passed to the caller before the template is saved.
+        On Error Resume Next
+        Dim erroreUnione As Exception = Nothing
         ' Groups with no rows are removed, empty paragraphs are dropped, and fields left without
         ' data are cleared. This keeps placeholders from being printed.
         wordDocument.MailMerge.RemoveEmptyGroup = True
@@ -67,7 +68,9 @@ Partial Public Class clStampaInterventoSuperbonus
 
         ' Each merge fills only the gTRS region, so several ExecuteNestedGroup calls can run one
         ' after another on the same document.
+        Err.Clear()
         wordDocument.MailMerge.ExecuteNestedGroup(ds, listaCampi)
+        If Err.Number <> 0 Then erroreUnione = Err.GetException()
 
 
 
@@ -108,7 +111,9 @@ Partial Public Class clStampaInterventoSuperbonus
             )
         pOutput = Nothing
 
+        Err.Clear()
         wordDocument.MailMerge.ExecuteNestedGroup(ds, listaCampi)
+        If Err.Number <> 0 Then erroreUnione = Err.GetException()
 
         ds = New DataSet
         ds.Tables.Add("TRSpost")
@@ -197,10 +202,17 @@ Partial Public Class clStampaInterventoSuperbonus
             )
         po = Nothing
 
+        Err.Clear()
         wordDocument.MailMerge.ExecuteNestedGroup(ds, listaCampi)
+        If Err.Number <> 0 Then erroreUnione = Err.GetException()
 
         ' The file must be saved and closed before TX Text Control loads it. Otherwise the chart
         ' step would start from the unmerged template.
+        If erroreUnione IsNot Nothing Then
+            wordDocument.Close()
+            On Error GoTo 0
+            Throw erroreUnione
+        End If
         wordDocument.Save(template)
         wordDocument.Close()
 
@@ -256,6 +268,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         ' and 85% of that is 17.86 cm. A 1000 px image is 26.46 cm, which gives
                         ' about 67.5%. That result is then multiplied by MaggiorazioneCaratteri.
                         Dim dimensione = 100 * (0.85 * (txControl.Sections.GetItem.Format.PageSize.Width * 0.0254) / (imgLoc.Width * 0.026458)) * GestoreTxtControl.MaggiorazioneCaratteri()
+                        imgLoc.Dispose()
                         ' The same percentage is used for width and height, so the aspect ratio is
                         ' kept.
                         InserisciImmagine(txControl, immagine, True, dimensione, dimensione)
@@ -281,9 +294,9 @@ Partial Public Class clStampaInterventoSuperbonus
     ''' OutCertEdificio, so every table must be built right after the matching load.
     ''' </summary>
     Private Sub stampaApeConvenevlarix(Template As String, scenario As TERMOLOG.Archivi.Certificazione.Scenario, capitolo As String)
-        On Error Resume Next
         Dim wordDocument As New WordDocument
         wordDocument.Open(Template, FormatType.Automatic)
+        On Error Resume Next
         wordDocument.MailMerge.RemoveEmptyGroup = True
         wordDocument.MailMerge.RemoveEmptyParagraphs = True
         wordDocument.MailMerge.ClearFields = True
@@ -361,6 +374,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
         'POST INTERVENTO
         CaricaDati(scenario.GUID)
+        ctrlChart.Dispose()
         ctrlChart = New ctrChartJS                                              'APE CONVENEVLARIX
         ' The GUID in the file name keeps the after-works chart apart from the before-works one,
         ' which has no GUID.
@@ -381,6 +395,7 @@ Partial Public Class clStampaInterventoSuperbonus
             ctrlChart.CaricaGrafico()
         End If
         ctrlChart.EsportaPhantom()
+        ctrlChart.Dispose()
         Dim cfr2 As String                                                      'APE CONVENEVLARIX
         cfr2 = IO.Path.Combine(pFoldertemp, "RISULTATI_CHART_APE_CONVENEVLARIX" & scenario.GUID & ".png")             'APE CONVENEVLARIX
         Dim cfr22 As Drawing.Image = Nothing                                    'APE CONVENEVLARIX
