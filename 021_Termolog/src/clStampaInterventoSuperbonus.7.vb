@@ -33,7 +33,11 @@ Partial Public Class clStampaInterventoSuperbonus
             If (mIstanzaDET Is Nothing) Then
 
                 mIstanzaDET = New BonusFiscali.clIstanzaDetrazioni(True)
-                mIstanzaDET.Serialize("")
+                If (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.PROGETTO) Or (scenario.TipoDiIntervento = Archivi.Certificazione.Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus) Then
+                    mIstanzaDET.Serialize(scenario.GUID)
+                Else
+                    mIstanzaDET.Serialize("")
+                End If
 
             Else
 
@@ -1263,7 +1267,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         If (edificio.CENTRALIZZATO_Riscaldamento) Then
                             'VERIFICHE CENTRALIZZATO
                             If (mVerificaDiLegge.IstanzaVerificheCENED2 IsNot Nothing) Then
-                                If (mVerificaDiLegge.IstanzaVerificheCENED2.RendimentoImpianto.VerificaRichiesta) Then
+                                If (mVerificaDiLegge.IstanzaVerificheCENED2.RendimentoImpianto.VerificaRichiesta OrElse mVerificaDiLegge.IstanzaVerificheCENED2.Eta.VerificaRichiesta) Then
                                     If (mVerificaDiLegge.IstanzaVerificheCENED2.RendimentoImpianto.VerificaRichiesta) Then
                                         verEta.Add(mVerificaDiLegge.IstanzaVerificheCENED2.RendimentoImpianto.Eta)
                                     Else
@@ -1281,7 +1285,7 @@ Partial Public Class clStampaInterventoSuperbonus
                                 End If
 
                                 If (mElencoIstanzeVerificheLeggeNumerate.Values(i).IstanzaVerificheCENED2 IsNot Nothing) Then
-                                    If (mElencoIstanzeVerificheLeggeNumerate.Values(i).IstanzaVerificheCENED2.RendimentoImpianto.VerificaRichiesta) Then
+                                    If (mElencoIstanzeVerificheLeggeNumerate.Values(i).IstanzaVerificheCENED2.RendimentoImpianto.VerificaRichiesta OrElse mElencoIstanzeVerificheLeggeNumerate.Values(i).IstanzaVerificheCENED2.Eta.VerificaRichiesta) Then
                                         If (mElencoIstanzeVerificheLeggeNumerate.Values(i).IstanzaVerificheCENED2.RendimentoImpianto.VerificaRichiesta) Then
                                             verEta.Add(mElencoIstanzeVerificheLeggeNumerate.Values(i).IstanzaVerificheCENED2.RendimentoImpianto.Eta)
                                         Else
@@ -1682,14 +1686,14 @@ Partial Public Class clStampaInterventoSuperbonus
 
             ele = New List(Of VerificheDiLegge.clElementoVerificato)
 
-            If pProgettoCorrente.IsLombardia AndAlso edificio.CENTRALIZZATO_Riscaldamento Then
+            If pProgettoCorrente.SuperBonusProgettista AndAlso pProgettoCorrente.IsLombardia AndAlso Not edificio.CENTRALIZZATO_Riscaldamento Then
                 For i = 0 To mElencoIstanzeVerificheLeggeNumerate.Count - 1
                     If (IsNothing(mElencoIstanzeVerificheLeggeNumerate.Values(i))) Then
                         Continue For
                     End If
 
-                    If Not mElencoIstanzeVerificheLeggeNumerate(i) Is Nothing AndAlso mElencoIstanzeVerificheLeggeNumerate(i).RendimentoCaldaia.VerificaRichiesta Then
-                        ele.AddRange(mElencoIstanzeVerificheLeggeNumerate(i).RendimentoCaldaia.ElementiVerificati)
+                    If Not mElencoIstanzeVerificheLeggeNumerate.Values(i) Is Nothing AndAlso mElencoIstanzeVerificheLeggeNumerate.Values(i).RendimentoCaldaia.VerificaRichiesta Then
+                        ele.AddRange(mElencoIstanzeVerificheLeggeNumerate.Values(i).RendimentoCaldaia.ElementiVerificati)
                     End If
                 Next
             Else
@@ -1731,14 +1735,14 @@ Partial Public Class clStampaInterventoSuperbonus
 
             ele = New List(Of VerificheDiLegge.clElementoVerificato)
 
-            If pProgettoCorrente.IsLombardia AndAlso edificio.CENTRALIZZATO_Riscaldamento Then
+            If pProgettoCorrente.SuperBonusProgettista AndAlso pProgettoCorrente.IsLombardia AndAlso Not edificio.CENTRALIZZATO_Riscaldamento Then
                 For i = 0 To mElencoIstanzeVerificheLeggeNumerate.Count - 1
                     If (IsNothing(mElencoIstanzeVerificheLeggeNumerate.Values(i))) Then
                         Continue For
                     End If
 
-                    If Not mElencoIstanzeVerificheLeggeNumerate(i) Is Nothing AndAlso mElencoIstanzeVerificheLeggeNumerate(i).EfficienzaPdc.VerificaRichiesta Then
-                        ele.AddRange(mElencoIstanzeVerificheLeggeNumerate(i).EfficienzaPdc.ElementiVerificati)
+                    If Not mElencoIstanzeVerificheLeggeNumerate.Values(i) Is Nothing AndAlso mElencoIstanzeVerificheLeggeNumerate.Values(i).EfficienzaPdc.VerificaRichiesta Then
+                        ele.AddRange(mElencoIstanzeVerificheLeggeNumerate.Values(i).EfficienzaPdc.ElementiVerificati)
                     End If
                 Next
             Else
@@ -1778,14 +1782,14 @@ Partial Public Class clStampaInterventoSuperbonus
             array.Add(dr)
 
             ele = New List(Of VerificheDiLegge.clElementoVerificato)
-            If pProgettoCorrente.IsLombardia AndAlso edificio.CENTRALIZZATO_Riscaldamento Then
+            If pProgettoCorrente.SuperBonusProgettista AndAlso pProgettoCorrente.IsLombardia AndAlso Not edificio.CENTRALIZZATO_Riscaldamento Then
                 For i = 0 To mElencoIstanzeVerificheLeggeNumerate.Count - 1
                     If (IsNothing(mElencoIstanzeVerificheLeggeNumerate.Values(i))) Then
                         Continue For
                     End If
 
-                    If Not mElencoIstanzeVerificheLeggeNumerate(i) Is Nothing AndAlso mElencoIstanzeVerificheLeggeNumerate(i).SistemaIbrido.VerificaRichiesta Then
-                        ele.AddRange(mElencoIstanzeVerificheLeggeNumerate(i).SistemaIbrido.ElementiVerificati)
+                    If Not mElencoIstanzeVerificheLeggeNumerate.Values(i) Is Nothing AndAlso mElencoIstanzeVerificheLeggeNumerate.Values(i).SistemaIbrido.VerificaRichiesta Then
+                        ele.AddRange(mElencoIstanzeVerificheLeggeNumerate.Values(i).SistemaIbrido.ElementiVerificati)
                     End If
                 Next
             Else
@@ -1968,7 +1972,8 @@ Partial Public Class clStampaInterventoSuperbonus
 
             If DataDia_QrW Then
                 ' Rows and unit indexes are parallel lists: row i is named after
-                ' edificio.UnitàImmobiliari(IndciUI_qrw(i)). An index is added for every non-null
+                ' edificio.UnitàImmobiliari(IndciUI_qrw(i)), or left unnamed past the end of the
+                ' index list. An index is added for every non-null
                 ' unit instance, even one without CENED2 data. Index 0 is added for a single-unit
                 ' building without centralized heating. The pairing holds when each unit
                 ' contributes exactly one element, in the same order.
@@ -2041,10 +2046,10 @@ Partial Public Class clStampaInterventoSuperbonus
                     If element.VerificaOK Then
                         ' Centralized heating leaves the unit column empty. Values use two
                         ' decimals: 54.376 prints as "54,38" under Italian settings.
-                        Template_Dt.Tables("VerificaQRW").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_qrw(i)).Nome), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
+                        Template_Dt.Tables("VerificaQRW").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_qrw.Count, edificio.UnitàImmobiliari(IndciUI_qrw(i)).Nome, "")), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
                     Else
                         'Riportare "NC" nella colonna valore e "-" nella colonna "Verificato SI/NO"
-                        Template_Dt.Tables("VerificaQRW").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_qrw(i)).Nome), "NC", element.Limite.ToString("N2"), "-"})
+                        Template_Dt.Tables("VerificaQRW").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_qrw.Count, edificio.UnitàImmobiliari(IndciUI_qrw(i)).Nome, "")), "NC", element.Limite.ToString("N2"), "-"})
                     End If
                     element = Nothing
                 Next
@@ -2141,10 +2146,10 @@ Partial Public Class clStampaInterventoSuperbonus
                     Dim element As VerificheDiLegge.clElementoVerificato = ele_qrgl(i)
 
                     If element.VerificaOK Then
-                        Template_Dt.Tables("VerificaQRHWC").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_qrgl(i)).Nome), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
+                        Template_Dt.Tables("VerificaQRHWC").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_qrgl.Count, edificio.UnitàImmobiliari(IndciUI_qrgl(i)).Nome, "")), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
                     Else
                         'Riportare "NC" nella colonna valore e "-" nella colonna "Verificato SI/NO"
-                        Template_Dt.Tables("VerificaQRHWC").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_qrgl(i)).Nome), "NC", element.Limite.ToString("N2"), "-"})
+                        Template_Dt.Tables("VerificaQRHWC").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_qrgl.Count, edificio.UnitàImmobiliari(IndciUI_qrgl(i)).Nome, "")), "NC", element.Limite.ToString("N2"), "-"})
                     End If
                     element = Nothing
                 Next
@@ -2263,10 +2268,10 @@ Partial Public Class clStampaInterventoSuperbonus
                     Dim element As VerificheDiLegge.clElementoVerificato = ele_FV(i)
 
                     If element.VerificaOK Then
-                        Template_Dt.Tables("VerificaFV").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_FV(i)).Nome), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
+                        Template_Dt.Tables("VerificaFV").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_FV.Count, edificio.UnitàImmobiliari(IndciUI_FV(i)).Nome, "")), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
                     Else
                         'Riportare "NC" nella colonna valore e "-" nella colonna "Verificato SI/NO"
-                        Template_Dt.Tables("VerificaFV").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_FV(i)).Nome), "NC", element.Limite.ToString("N2"), "-"})
+                        Template_Dt.Tables("VerificaFV").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_FV.Count, edificio.UnitàImmobiliari(IndciUI_FV(i)).Nome, "")), "NC", element.Limite.ToString("N2"), "-"})
                     End If
                     element = Nothing
                 Next
@@ -2357,10 +2362,10 @@ Partial Public Class clStampaInterventoSuperbonus
                     Dim element As VerificheDiLegge.clElementoVerificato = ele_dlgs28_Epi(i)
 
                     If element.VerificaOK Then
-                        Template_Dt.Tables("VerifcaDlgs28").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_dlgs28_Epi(i)).Nome), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
+                        Template_Dt.Tables("VerifcaDlgs28").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_dlgs28_Epi.Count, edificio.UnitàImmobiliari(IndciUI_dlgs28_Epi(i)).Nome, "")), element.Valore.ToString("N2"), element.Limite.ToString("N2"), IIf(element.Verificato, "SI", "NO")})
                     Else
                         'Riportare "NC" nella colonna valore e "-" nella colonna "Verificato SI/NO"
-                        Template_Dt.Tables("VerifcaDlgs28").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", edificio.UnitàImmobiliari(IndciUI_dlgs28_Epi(i)).Nome), "NC", element.Limite.ToString("N2"), "-"})
+                        Template_Dt.Tables("VerifcaDlgs28").Rows.Add(New Object() {If(edificio.CENTRALIZZATO_Riscaldamento, "", If(i < IndciUI_dlgs28_Epi.Count, edificio.UnitàImmobiliari(IndciUI_dlgs28_Epi(i)).Nome, "")), "NC", element.Limite.ToString("N2"), "-"})
                     End If
                     element = Nothing
                 Next

@@ -53,4 +53,18 @@ Public Class Issue88CTests
         Assert.Empty(pagine)
     End Sub
 
+    <Fact> Sub Verifiche_scenario_senza_registro_proprio_non_sovrascrivono_il_registro_comune()
+        Dim d = Cartella()
+        Dim comune As New Termolog.BonusFiscali.clIstanzaDetrazioni(True) With {.guidCentrale = "registro comune"}
+        comune.Serialize("")
+        Dim scenario As New Scenario(Guid.NewGuid().ToString(), d) With {.TipoDiIntervento = Scenario.E_TIPO_REN.REN_NuoviInterventiSuperbonus}
+
+        Dim stampa As New Termolog.clStampaInterventoSuperbonus("", "", d)
+        GetType(Termolog.clStampaInterventoSuperbonus).GetMethod("stampaVerifiche", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(stampa, {Path.Combine(d, "Superbonus_interventi_verifiche.doc"), scenario, "3"})
+
+        ' the blank register goes under the scenario's own key; the shared one keeps its data
+        Assert.Equal("registro comune", Termolog.BonusFiscali.clIstanzaDetrazioni.DeSerialize("").guidCentrale)
+        Assert.True(File.Exists(Termolog.BonusFiscali.clIstanzaDetrazioni.RecuperaNomeXML(d, scenario.GUID)))
+    End Sub
+
 End Class
