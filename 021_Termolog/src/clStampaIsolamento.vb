@@ -620,8 +620,9 @@ Public Class clStampaIsolamento
         ' Both workers are awaited before the loops below read ap and AssociazioniPT repeatedly.
         If istanzaProgetto_Calcolate = False Then ThreadIstanzaProgetto.Join()
         If associazPT_Calcolate = False Then ThreadassociazPT.Join()
-        ' ap is Nothing when no instance was added for _GUID.
+        ' ap is Nothing when no instance was added for _GUID; no part is then produced.
         Dim ap = IstanzaProgetto(_GUID)
+        If ap Is Nothing Then Return ""
 
         Dim listaNomiStampe As New List(Of String)
 
@@ -749,11 +750,9 @@ Public Class clStampaIsolamento
 
         'seleziono il TEMPLATE dove inserire i dati
         Dim fileTemplate As String = Path.Combine(Termolog.Strumenti.Programma.Folder_Templates, String.Format("L10_Allegato_involucro_Ponti_Associati.doc"))
-        ' The name depends only on zone GUID, locale description and structure code. Two locali of
-        ' one zone with the same description and code map to the same file: the later section
-        ' overwrites the earlier one, and although the path is listed twice it is appended once,
-        ' because the first append deletes the file.
-        Dim fileName As String = Path.Combine(foldertemp, Archivi.ClGlobal.pulisciStringa(("AssStruPT_" + ZR.GUID + "_" + nomeLocale + "_" + strutturaCorrente.Codice_Stru + ".doc"), "-"))
+        ' The name depends on zone GUID, locale description, locale id and structure code, so two
+        ' locali of one zone with the same description and code map to different files.
+        Dim fileName As String = Path.Combine(foldertemp, Archivi.ClGlobal.pulisciStringa(("AssStruPT_" + ZR.GUID + "_" + nomeLocale + "_" + strutturaCorrente.IDLocale.ToString() + "_" + strutturaCorrente.Codice_Stru + ".doc"), "-"))
         File.Copy(fileTemplate, fileName, True)
         'setto i dati
         Dim doc As New Syncfusion.DocIO.DLS.WordDocument
@@ -870,7 +869,11 @@ Public Class clStampaIsolamento
                 clDetrazioni = New BonusFiscali.clIstanzaDetrazioni(True)
             End If
 
-            verifiche_STRUTTURE = clDetrazioni.verifiche_STRUTTURE
+            If clDetrazioni Is Nothing Then
+                verifiche_STRUTTURE = New Archivi.ElencoStrutturePerVerifica()
+            Else
+                verifiche_STRUTTURE = clDetrazioni.verifiche_STRUTTURE
+            End If
         Else
 
             Dim inputCertificazione = Archivi.ElencoStrutturePerVerifica.E_CERTIFICAZIONE.UI
