@@ -306,11 +306,11 @@ Partial Public Class clStampaL10_sf
 
                         If fabbisognoSolare > 0 Then
                             ' copertoSolare and fabbisognoSolare are never reset between
-                            ' systems, so each step divides running totals, and Math.Max keeps
-                            ' the highest ratio seen. Example: 200/400 gives 50, then adding
-                            ' 100/600 gives 300/1000 = 30, and 50 is printed. The result is
-                            ' capped at 100.
-                            perc_R_H0 = Math.Max(perc_R_H0, (copertoSolare / fabbisognoSolare) * 100)
+                            ' systems, so each step divides running totals, and the last step
+                            ' gives total covered over total demand. Example: 200/400 gives 50,
+                            ' then adding 100/600 gives 300/1000 = 30, and 30 is printed. The
+                            ' result is capped at 100.
+                            perc_R_H0 = (copertoSolare / fabbisognoSolare) * 100
 
                             If perc_R_H0 > 100 Then perc_R_H0 = 100
                         End If
