@@ -244,6 +244,7 @@ Partial Public Class clStampaL10_sf
             document.MailMerge.ExecuteNestedGroup(dataSet2, entrylist)
             document.Save(TemplateLavoro)
             document.Close()
+            If Timbro IsNot Nothing Then Timbro.Dispose()
 
         Else
 

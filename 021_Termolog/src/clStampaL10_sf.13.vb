@@ -970,6 +970,7 @@ Partial Public Class clStampaL10_sf
 
         objDoc.Save(TemplateLavoro)
         objDoc.Close()
+        If Timbro IsNot Nothing Then Timbro.Dispose()
 
     End Sub
 

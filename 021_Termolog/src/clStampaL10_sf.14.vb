@@ -139,9 +139,15 @@ Partial Public Class clStampaL10_sf
 
                     Dim ver As clVerificheLegge90 = Me.VerificheLegge90(x.GUID)
 
-                    ' Keys are unit names. A second unit with the same name makes Add raise, so
-                    ' that unit gets no row.
-                    dizionarioVERIFICHE.Add(x.Nome, ver)
+                    ' Keys are unit names. A second unit with the same name gets a numbered
+                    ' suffix, so that unit still gets its row.
+                    Dim nomeChiave As String = x.Nome
+                    Dim n As Integer = 2
+                    While dizionarioVERIFICHE.ContainsKey(nomeChiave)
+                        nomeChiave = x.Nome & " (" & n.ToString() & ")"
+                        n += 1
+                    End While
+                    dizionarioVERIFICHE.Add(nomeChiave, ver)
 
                     x = Nothing
                 Next
@@ -337,6 +343,7 @@ Partial Public Class clStampaL10_sf
         ' The merged document is saved over the working copy made at the start.
         doc.Save(TemplateLavoro)
         doc.Close()
+        If imgTimbro IsNot Nothing Then imgTimbro.Dispose()
 
     End Sub
 

@@ -156,6 +156,7 @@ Partial Public Class clStampaL10_sf
 
         document.Save(TemplateLavoro)
         document.Close()
+        If Timbro1 IsNot Nothing Then Timbro1.Dispose()
     End Sub
 
 #Region "Superbonus"
