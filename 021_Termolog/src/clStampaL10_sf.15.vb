@@ -107,7 +107,7 @@ Partial Public Class clStampaL10_sf
                 c3 = IIf(p_ed.SolariFotovoltaici.Count > 0, Format(LIMITE_Legge90_PotenzaMinima_PHV(PHVsLorda, risultati_2013.GUID_Certificazione), "#,##0.00"), "-")
 
                 ' When VerificaOK is false the verdict is "-", whatever Verificato holds.
-                If Vdl.Dlgs_28_Epi.ElementiVerificati(0).VerificaOK Then
+                If Not IsNothing(Vdl.Dlgs_28_Epi.ElementiVerificati) AndAlso Vdl.Dlgs_28_Epi.ElementiVerificati.Count > 0 AndAlso Vdl.Dlgs_28_Epi.ElementiVerificati(0).VerificaOK Then
                     If Vdl.Dlgs_28_Epi.ElementiVerificati(0).Verificato Then
                         EsitoComplessivo = "Verificato"
                     Else
@@ -247,7 +247,7 @@ Partial Public Class clStampaL10_sf
             c11 = (risultati_2013.Qp_W_tot / 3.6).ToString("N2")
 
             c12 = Format(IIf(p_prog.IsCalcolatoMotoreCENED2, risultati_2013.QrW_CENED2, risultati_2013.QrW), "#,##0.0")
-            c13 = IIf(risultati_2013.QrW >= LIMITE_QrW_Minima, "Verificato", "Non verificato")
+            c13 = IIf(IIf(p_prog.IsCalcolatoMotoreCENED2, risultati_2013.QrW_CENED2, risultati_2013.QrW) >= LIMITE_QrW_Minima, "Verificato", "Non verificato")
 
 
             Dim c101 As String = GetField("DescrizioneFER912", dizionario, "")
@@ -255,7 +255,7 @@ Partial Public Class clStampaL10_sf
             ' by 3.6. For example, 3.6 + 7.2 + 10.8 gives 6.00.
             Dim c102 As String = Format((risultati_2013.Qp_C_ren / 3.6) + (risultati_2013.Qp_H_ren / 3.6) + (risultati_2013.Qp_W_ren / 3.6), "#,##0.00")
             Dim c203 As String = Format((risultati_2013.Qp_C_tot / 3.6) + (risultati_2013.Qp_H_tot / 3.6) + (risultati_2013.Qp_W_tot / 3.6), "#,##0.00")
-            Dim c105_1 As String = IIf(risultati_2013.Qrgl >= LIMITE_QrGL_Minima, "Verificato", "Non verificato")
+            Dim c105_1 As String = IIf(IIf(p_prog.IsCalcolatoMotoreCENED2, risultati_2013.Qrgl_CENED2, risultati_2013.Qrgl) >= LIMITE_QrGL_Minima, "Verificato", "Non verificato")
             Dim c106 As String = GetField("912_1", dizionario, "")
             Dim c107 As String = GetField("912_2", dizionario, "")
             Dim c108 As String = GetField("913Descrizione", dizionario, "")
@@ -290,8 +290,6 @@ Partial Public Class clStampaL10_sf
             ' The argument order must match the column order above. c1 fills Qrw_h_c, c2 fills
             ' Pfoto, c3 fills PFotomin and c4 fills VerificaPFoto.
             ds_schema1_ER.Tables("Schema1_ER").Rows.Add(c5, c6, c7, c8, c10, c11, c12, c13, c101, c102, c203, c1, c105_1, c106, c107, c108, c2, c3, c109, c110, c111, c112, c113, c4, c114, c115)
-
-            objDoc.MailMerge.ExecuteNestedGroup(ds_schema1_ER, newGroup)
 
 #End Region
 
@@ -361,10 +359,9 @@ Partial Public Class clStampaL10_sf
                                     If ct.generatori_CALCOLO(i).outH.Qos_POMPE_Primario_Stagionale_ren = 0 AndAlso ct.generatori_CALCOLO(i).outW.Qos_POMPE_Primario_Stagionale_ren = 0 Then
                                         ' PDC_NOREN and PDC_REN are only added by the first heat
                                         ' pump found, and later ones never change them. These keys
-                                        ' were already read into c111 and c112 before this loop
-                                        ' runs, so values added here do not reach this chapter's
-                                        ' Schema1_ER row. They only reach later readers of the
-                                        ' caller's dictionary.
+                                        ' are read again into the Schema1_ER row after this loop,
+                                        ' and they also reach later readers of the caller's
+                                        ' dictionary.
                                         If dizionario.ContainsKey("PDC_NOREN") = False Then
                                             dizionario.Add("PDC_NOREN", "X")
                                             dizionario.Add("PDC_REN", " ")
@@ -443,6 +440,13 @@ Partial Public Class clStampaL10_sf
                 Dim s() As String = listpdc(i).Split("|")
                 ds_sch1_pdc.Tables("Ver_pdc").Rows.Add(s(0), s(1), s(2), s(3), s(4), s(5))
             Next
+            ds_schema1_ER.Tables("Schema1_ER").Rows(0)("PDC_REN") = GetField("PDC_REN", dizionario, "")
+            ds_schema1_ER.Tables("Schema1_ER").Rows(0)("PDC_NOREN") = GetField("PDC_NOREN", dizionario, "")
+            newGroup.Clear()
+            newGroup.Add(newGroupDict3)
+            objDoc.MailMerge.ExecuteNestedGroup(ds_schema1_ER, newGroup)
+            newGroup.Clear()
+            newGroup.Add(newGroupDict4)
             objDoc.MailMerge.ExecuteNestedGroup(ds_sch1_pdc, newGroup)
 #End Region
 
@@ -540,7 +544,7 @@ Partial Public Class clStampaL10_sf
         noresCanalizzazioni = GetField("noresCanalizzazioni", dizionario, "")
         ' noresPosti is a string, so it is converted to a number before dividing. With 12 parking
         ' spaces the threshold is 2.4, so 3 ducts give "SI" and 2 give "NO".
-        verificaCanalizzazioni_nores = IIf(Val(noresCanalizzazioni) >= noresPosti / 5, "SI", "NO")
+        verificaCanalizzazioni_nores = IIf(Val(noresCanalizzazioni) >= Val(noresPosti) / 5, "SI", "NO")
         res = GetField("res", dizionario, "")
         resPosti = GetField("resPosti", dizionario, "")
         resRicarica = GetField("resRicarica", dizionario, "")
