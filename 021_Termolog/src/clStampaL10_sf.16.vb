@@ -354,7 +354,7 @@ Partial Public Class clStampaL10_sf
             Else
                 carb_ok = False
             End If
-            ds.Tables("Etageneratore").Rows.Add(dr(0), dr(1), dr(4), dr(7), dr(2), dr(5), dr(8), IIf(carb_ok, "Verificato", "Non verificato"))
+            ds.Tables("Etageneratore").Rows.Add(dr(0), dr(1), dr(7), dr(4), dr(2), dr(8), dr(5), IIf(carb_ok, "Verificato", "Non verificato"))
         Next
 
         wd.MailMerge.ExecuteNestedGroup(ds, arr)
@@ -467,7 +467,7 @@ Partial Public Class clStampaL10_sf
             ' If(Not carb_ok, False, calo_ok) equals carb_ok AndAlso calo_ok. A generator row
             ' leaves slot 12 empty and the "El" row leaves slots 3, 6 and 9 empty, so each row is
             ' judged only on the outcomes it actually holds.
-            ds.Tables("Eta_gn_generatore").Rows.Add(dr(0), dr(1), dr(4), dr(7), dr(10), dr(2), dr(5), dr(8), dr(11),
+            ds.Tables("Eta_gn_generatore").Rows.Add(dr(0), dr(1), dr(7), dr(4), dr(10), dr(2), dr(8), dr(5), dr(11),
                                                     IIf(If(Not carb_ok, False, calo_ok), "Verificato", "Non verificato"))
         Next
 
