@@ -960,7 +960,7 @@ Partial Public Class clStampaL10_sf
                 Else
                     ' The exported surplus is divided by 3.6 here, at print time, and labelled
                     ' kWh.
-                    ds.Tables("en_del_exp").Rows.Add("Energia elettrica da rete " & Choose(j + 1, "H", "W", "C", "L", "V", "T"), "kWh", (e_del_onsite(j) / 3.6).ToString("N2"))
+                    ds.Tables("en_del_exp").Rows.Add("Energia elettrica esportata " & Choose(j + 1, "H", "W", "C", "L", "V", "T"), "kWh", (e_del_onsite(j) / 3.6).ToString("N2"))
                 End If
             Next
         Else

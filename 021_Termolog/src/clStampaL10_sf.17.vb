@@ -883,8 +883,8 @@ Partial Public Class clStampaL10_sf
                 'qui visualizziamo 
                 If Not Choose(i + 1, p_prog.EdificioNonDotatoDiImpianto_RISC_2013, p_prog.EdificioNonDotatoDiImpianto_ACS_2013, p_prog.EdificioNonDotatoDiImpianto_RAFF_2013, p_prog.EdificioNonDotatoDiImpianto_ILL_2013, p_prog.EdificioNonDotatoDiImpianto_VENT_2013, p_prog.EdificioNonDotatoDiImpianto_TRA_2013) Then
                     ' Exported energy is the seasonal photovoltaic surplus divided by 3.6, one row
-                    ' per served service. Every row carries the same label and no service letter.
-                    ds.Tables("en_del_exp").Rows.Add("Energia elettrica da rete", "kWh", (Q_tot(i) / 3.6).ToString("N2"))
+                    ' per served service. Each row is labelled with its service letter.
+                    ds.Tables("en_del_exp").Rows.Add("Energia elettrica esportata " & Choose(i + 1, "H", "W", "C", "L", "V", "T"), "kWh", (Q_tot(i) / 3.6).ToString("N2"))
                 End If
 
             Next

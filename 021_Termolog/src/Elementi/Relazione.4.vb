@@ -963,7 +963,7 @@ Partial Public Class Relazione
                             ' The skip rule must match the count above, which keeps the H and W
                             ' rows even at zero.
                             If Valori(i) = 0 AndAlso i > 1 Then Continue For
-                            GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia elettrica da rete")
+                            GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 1, "Energia elettrica esportata")
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Left
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, table, r, 2, IIf(i = 0, "H", IIf(i = 1, "W", IIf(i = 2, "C", IIf(i = 3, "L", IIf(i = 4, "V", IIf(i = 5, "T", "-")))))))
                             txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right

@@ -1104,7 +1104,7 @@ Partial Public Class Relazione
                     For k1 = 0 To 5
                         If Potenze(k1) = 0.0 And k1 > 1 Then
                         Else
-                            ScriviCella_TabelleVariabili(txText, table2, j, 1, "Energia elettrica da rete")
+                            ScriviCella_TabelleVariabili(txText, table2, j, 1, "Energia elettrica esportata")
                             txText.Selection.ParagraphFormat.Alignment = 1
                             ScriviCella_TabelleVariabili(txText, table2, j, 2, Choose(k1 + 1, "H", "W", "C", "L", "V", "T"))
                             txText.Selection.ParagraphFormat.Alignment = 3
