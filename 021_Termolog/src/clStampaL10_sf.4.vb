@@ -420,7 +420,7 @@ Partial Public Class clStampaL10_sf
             ' The text is converted to a number with the current culture. The test is strictly
             ' greater, so "0,70" under Italian settings passes and exactly 0.65 gives "Non
             ' verificato".
-            If RiflCOP_piane > 0.65 Then
+            If IsNumeric(RiflCOP_piane) AndAlso RiflCOP_piane > 0.65 Then
                 RiflCOP_piane_Verifica = "Verificato"
             Else
                 RiflCOP_piane_Verifica = "Non verificato"
@@ -428,7 +428,7 @@ Partial Public Class clStampaL10_sf
 
             RiflCOP_falda = GetField("RiflCOP_falda", dizionario, "")
             ' Same conversion with a strict threshold of 0.3: 0.31 passes, 0.3 does not.
-            If RiflCOP_falda > 0.3 Then
+            If IsNumeric(RiflCOP_falda) AndAlso RiflCOP_falda > 0.3 Then
                 RiflCOP_falda_Verifica = "Verificato"
             Else
                 RiflCOP_falda_Verifica = "Non verificato"
