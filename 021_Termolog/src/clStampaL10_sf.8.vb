@@ -91,9 +91,10 @@ Partial Public Class clStampaL10_sf
             Dim Caratt_Scherm As String = GetField("Caratt_Scherm", dizionario, "")
             Dim SchermoOpache As String = GetField("SchermoOpache", dizionario, "")
 
-            ' CDbl parses with the current culture, and the test is strict. For example, 0.66
+            ' Double.TryParse parses with the current culture, and the test is strict. For example, 0.66
             ' gives Verificato, while exactly 0.65 gives Non verificato.
-            If CDbl(RiflCOP_piane) > 0.65 Then
+            Dim valRifl As Double
+            If Double.TryParse(RiflCOP_piane, valRifl) AndAlso valRifl > 0.65 Then
                 RiflCOP_piane_Verifica = "Verificato"
             Else
                 RiflCOP_piane_Verifica = "Non verificato"
@@ -101,7 +102,7 @@ Partial Public Class clStampaL10_sf
 
             ' This is the same strict test with a limit of 0.3. For example, 0.31 gives Verificato
             ' and 0.30 does not.
-            If CDbl(RiflCOP_falda) > 0.3 Then
+            If Double.TryParse(RiflCOP_falda, valRifl) AndAlso valRifl > 0.3 Then
                 RiflCOP_falda_Verifica = "Verificato"
             Else
                 RiflCOP_falda_Verifica = "Non verificato"
