@@ -1513,7 +1513,7 @@ Partial Public Class clStampaL10_sf
 
                     Else
 
-                        Dim tipo_servizio As String = String.Format("Energia elettrica da rete [{0}]", Choose(tabB_1 + 1, "H", "W", "C", "L", "V", "T"))
+                        Dim tipo_servizio As String = String.Format("Energia elettrica esportata [{0}]", Choose(tabB_1 + 1, "H", "W", "C", "L", "V", "T"))
                         DataSet_sf.Tables("en_del_exp").Rows.Add(tipo_servizio, "kWh", (col_ext_toUsa(tabB_1) / 3.6).ToString("N2"))
                     End If
                 Next
