@@ -25,6 +25,13 @@ Public Class clStampaRelazioneModello
     Public Sub New(Optional ByRef pg As System.Windows.Forms.ProgressBar = Nothing)
         Me.pg = pg
     End Sub
+
+    Private Function CaricaRidimensionata(ByVal percorso As String) As Drawing.Image
+        Dim originale As Drawing.Image = Immagini.CaricaImmagine(percorso)
+        Dim ridotta As Drawing.Image = Immagini.Ridimensiona(originale, 600)
+        If Not IsNothing(originale) AndAlso Not ReferenceEquals(originale, ridotta) Then originale.Dispose()
+        Return ridotta
+    End Function
     Private istanzaINVOLUCRO As clInvolucro
     ''' <summary>
     ''' The envelope is computed on first use and then reused by every chapter of this instance.
@@ -715,10 +722,10 @@ Public Class clStampaRelazioneModello
 
         ' A missing view leaves its image as Nothing, so that image field stays empty. Each
         ' view found is resized with 600 as the size argument.
-        If IO.File.Exists(PATH1) Then imgPATH1 = Immagini.Ridimensiona(Immagini.CaricaImmagine(PATH1), 600)
-        If IO.File.Exists(PATH2) Then imgPATH2 = Immagini.Ridimensiona(Immagini.CaricaImmagine(PATH2), 600)
-        If IO.File.Exists(PATH3) Then imgPATH3 = Immagini.Ridimensiona(Immagini.CaricaImmagine(PATH3), 600)
-        If IO.File.Exists(PATH4) Then imgPATH4 = Immagini.Ridimensiona(Immagini.CaricaImmagine(PATH4), 600)
+        If IO.File.Exists(PATH1) Then imgPATH1 = CaricaRidimensionata(PATH1)
+        If IO.File.Exists(PATH2) Then imgPATH2 = CaricaRidimensionata(PATH2)
+        If IO.File.Exists(PATH3) Then imgPATH3 = CaricaRidimensionata(PATH3)
+        If IO.File.Exists(PATH4) Then imgPATH4 = CaricaRidimensionata(PATH4)
 
         ds.Tables("DettagliInvolucro").Rows.Add(imgPATH1, imgPATH2, imgPATH3, imgPATH4)
 
@@ -729,6 +736,10 @@ Public Class clStampaRelazioneModello
             listaPath.Add(outputfile)
             doc.Close()
         End If
+        If Not IsNothing(imgPATH1) Then imgPATH1.Dispose()
+        If Not IsNothing(imgPATH2) Then imgPATH2.Dispose()
+        If Not IsNothing(imgPATH3) Then imgPATH3.Dispose()
+        If Not IsNothing(imgPATH4) Then imgPATH4.Dispose()
 
         'DETTAGLIO ELEMENTI PER UTILIZZO ARCHIVIO
         Dim nome_UI As String
@@ -1215,11 +1226,10 @@ Public Class clStampaRelazioneModello
                                 ' unit, however many zones or ramifications reach that system.
                                 If listaID.Contains(Ram.GUID_SI) = False Then
                                     listaID.Add(Ram.GUID_SI)
-                                    ' Continue For jumps to the next ramification. For a
-                                    ' system that is not analytic, the utenza, terziario and
-                                    ' air pipes below are not listed for this ramification
-                                    ' either.
-                                    If Not SI.Distribuzione_E_Analitica Then Continue For
+                                    ' Primary pipes are listed only for an analytic system.
+                                    ' The utenza, terziario and air pipes below are listed
+                                    ' for every ramification either way.
+                                    If SI.Distribuzione_E_Analitica Then
 
                                     For Each item In SI.DistribuzioneIdronica.Tubazioni
                                         ' Primary pipes take the system type plus "
@@ -1231,6 +1241,7 @@ Public Class clStampaRelazioneModello
                                     For Each item In SI.DistribuzioneAeraulica.Tubazioni
                                         lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Primario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(item.Disposizione) & "|" & item.U.ToString("N3"))
                                     Next
+                                    End If
                                 End If
 
                                 ' Secondary and terziario pipes are listed for every
@@ -1265,12 +1276,13 @@ Public Class clStampaRelazioneModello
 
                                 If listaID.Contains(Ram.GUID_SI) = False Then
                                     listaID.Add(Ram.GUID_SI)
-                                    If Not SI.Distribuzione_E_Analitica Then Continue For
+                                    If SI.Distribuzione_E_Analitica Then
 
                                     For Each item In SI.Distribuzione.Tubazioni
                                         lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Primario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|" & item.OUT.U(0).ToString("N3"))
 
                                     Next
+                                    End If
                                 End If
 
                                 For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.W, ZR.Id, Ram.GUID)
@@ -1299,7 +1311,7 @@ Public Class clStampaRelazioneModello
 
                                 If listaID.Contains(Ram.GUID_SI) = False Then
                                     listaID.Add(Ram.GUID_SI)
-                                    If Not SI.Distribuzione_E_Analitica Then Continue For
+                                    If SI.Distribuzione_E_Analitica Then
 
                                     For Each item In SI.DistribuzioneIdronica.Tubazioni
                                         lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Primario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione.E_Disposizione_2013_DaEnum_aString(item.Disposizione_2013) & "|" & item.OUT.U(0).ToString("N3"))
@@ -1308,6 +1320,7 @@ Public Class clStampaRelazioneModello
                                     For Each item In SI.DistribuzioneAeraulica.Tubazioni
                                         lista3.Add(item.Descrizione & "|" & TERMOLOG.Archivi.cl_SistemaImpiantistico.Tipologia_DaEnum_aString(SI.Tipologia) & " [Primario]|" & item.Lunghezza.ToString("N1") & "|" & TERMOLOG.Archivi.clTubazione_Aria.E_Disposizione_DaEnum_aString(item.Disposizione) & "|" & item.U.ToString("N3"))
                                     Next
+                                    End If
                                 End If
 
                                 For Each item In p_ed.Get_Tubazioni_ACQUA_Utenza_Secondario_di_ZR_di_Ram(TERMOLOG.Archivi.ClGlobal.E_SERVIZIO.C, ZR.Id, Ram.GUID)
