@@ -3,9 +3,9 @@ Imports TERMOLOG.Archivi
 
 Public Class clStampaSopralluogo
     Public Function StampaModello(ByVal apri As Boolean) As String
-        ' A failing step is skipped and the next one still runs, so the path is returned even
-        ' if the copy, merge or save did not happen.
-        On Error Resume Next
+        ' A failing step stops the method, so the path is returned only if the copy, merge
+        ' and save happened.
+        On Error GoTo 0
         Dim template As String = GetTemplate()
 
         'Copio su cartella NON di sistema
@@ -42,9 +42,9 @@ Public Class clStampaSopralluogo
     End Function
 
     Public Sub StampaSopralluogo(ByVal sopralluogo As TERMOLOG.Archivi.clSopralluogo, ByVal UI As TERMOLOG.Archivi.Edificio.UnitàImmobiliare, ByVal template As String)
-        ' A failing step is skipped and the rest still runs, so a failed lookup leaves its
-        ' field unset instead of stopping the report.
-        On Error Resume Next
+        ' Copying, loading, merging and saving stop on error; only a failed lookup below is
+        ' skipped, leaving its field unset instead of stopping the report.
+        On Error GoTo 0
         Dim template_orig As String = GetTemplate()
 
         'Copio su cartella NON di sistema
@@ -66,6 +66,7 @@ Public Class clStampaSopralluogo
 
         Dim row As DataRow = ds.Tables("Verbale").NewRow
 
+        On Error Resume Next
         'qui riempio il modello
         row.Item("tecnicocertificatore") = GetCertificatore()
 
@@ -119,6 +120,7 @@ Public Class clStampaSopralluogo
         ' short date format.
         row.Item("Data_doc") = Now.ToShortDateString
 
+        On Error GoTo 0
         ds.Tables("Verbale").Rows.Add(row)
 
         'Eseguo stampa
