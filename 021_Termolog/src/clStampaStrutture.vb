@@ -38,6 +38,8 @@ Public Class clStampaStrutture
 
         Dim X As New frmStampa_SelezioneStrutture(False)
         If X.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            X.Dispose()
+            Call Set_Immagini3D(_Immagini3D)
             Windows.Forms.Cursor.Current = Cursors.Default
             Return String.Empty
         End If
@@ -106,6 +108,8 @@ Public Class clStampaStrutture
 
                 ' On cancellation nothing is saved and an empty string is returned.
                 If fst.Annullato Then
+                    X.Dispose()
+                    Call Set_Immagini3D(_Immagini3D)
                     Windows.Forms.Cursor.Current = Cursors.Default
                     Return String.Empty
                 End If
@@ -130,6 +134,7 @@ Public Class clStampaStrutture
             End Using
         End If
 
+        X.Dispose()
         Call Set_Immagini3D(_Immagini3D)
         Windows.Forms.Cursor.Current = Cursors.Default
         Stampa_Strutture_Tutte = Prima
@@ -566,13 +571,14 @@ Public Class clStampaStrutture
                     If kvp.Value.TipoOpaca = tipoopaca Then
                         If kvp.Value.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA OrElse kvp.Value.Tipo = E_TIPO_STRUTTURA.STRUTTURA_OPACA_APERTURA Then
                             Lista.Add(Stampa_Opaca(kvp.Value.id))
+                            pre_Stato = kvp.Value.Nome
                         End If
                     End If
                     fst.Stato = kvp.Value.Nome
                     fst.Avanza(1)
-                    pre_Stato = kvp.Value.Nome
                 Next
                 If fst.Annullato Then
+                    Call Set_Immagini3D(_immagini)
                     Windows.Forms.Cursor.Current = Cursors.Default
                     Return String.Empty
                 End If
@@ -583,6 +589,7 @@ Public Class clStampaStrutture
                 If File.Exists(Prima) Then File.Delete(Prima)
                 GestoreSyncfusion.ApplicaStile(DEP)
                 DEP.Save(Prima, Syncfusion.DocIO.FormatType.Doc)
+                If DEP Is Nothing Then Prima = String.Empty
                 DEP = Nothing
                 fst.Avanza(1)
                 fst.Close()
