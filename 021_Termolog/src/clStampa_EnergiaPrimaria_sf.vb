@@ -418,6 +418,7 @@ Partial Public Class clStampa_EnergiaPrimaria_sf
 
         End If
 
+        On Error GoTo 0
         salva(nomeFile)
 
     End Sub

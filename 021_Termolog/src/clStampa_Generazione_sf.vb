@@ -348,6 +348,7 @@ Public Class clStampa_Generazione_sf
 
         End If
 
+        On Error GoTo 0
         ' salva closes the document built in the constructor, and nothing in this class creates
         ' another one.
         salva(nomeFile)

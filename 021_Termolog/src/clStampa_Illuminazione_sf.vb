@@ -323,6 +323,7 @@ Public Class clStampa_Illuminazione_sf
             stampaLegenda()
         End If
 
+        On Error GoTo 0
         ' Runs even when both sections are skipped, saving a document with no rows.
         salva(nomeFile)
     End Sub

@@ -222,6 +222,8 @@ Public Class clStampa_Involucro_sf
 
         stampaLegenda()
 
+        On Error GoTo 0
+
         ' Closes the document, so this instance cannot produce a second file.
         salva(nomeFile)
 
