@@ -83,7 +83,7 @@ Partial Public Class clStampa_Progetto
                     ' Until the worker marks itself done, this polls every
                     ' TempoMedioDispersioniPicco ms until the worker adds a result for this GUID.
                     ' Once the worker has finished, a GUID it never added yields an empty string.
-                    While Not _stampeDispersioniPicco.ContainsKey(GUID)
+                    While Not DispersioniPicco_Calcolate AndAlso Not _stampeDispersioniPicco.ContainsKey(GUID)
                         Thread.Sleep(TempoMedioDispersioniPicco)
                     End While
                 End If
@@ -108,7 +108,7 @@ Partial Public Class clStampa_Progetto
                 If Not PotenzePicco_Calcolate Then
                     ' Same wait as for the peak losses: poll every TempoMedioPotenzePicco ms while
                     ' the worker runs. After it finishes, a missing GUID gives an empty string.
-                    While Not _stampePotenzePicco.ContainsKey(GUID)
+                    While Not PotenzePicco_Calcolate AndAlso Not _stampePotenzePicco.ContainsKey(GUID)
                         Thread.Sleep(TempoMedioPotenzePicco)
                     End While
                 End If
