@@ -52,8 +52,9 @@ Public Class clTrasporto
 
     Public Overridable Sub CalcolaTutto()
         On Error Resume Next
-        ' Each run numbers its logs again from 001.
+        ' Each run numbers its logs again from 001, after removing the logs of any earlier run.
         nProgr = 0
+        Cancella_TXT_Vecchi()
         Azzera()
 
         Fabbisogno_Ascensori()
