@@ -930,7 +930,13 @@ Public Class clXLS_CarichiEstivi
         excelEngine = New ExcelEngine()
         applicationIO = excelEngine.Excel
 
+        workbook = Nothing
         workbook = applicationIO.Workbooks.Open(nomeTemplate)
+        If workbook Is Nothing Then
+            excelEngine.Dispose()
+            istanzaProgetto_C = Nothing
+            Exit Sub
+        End If
 
         Dim stepCount As Integer = 0
         If boolStampa_Input Then stepCount += 1
@@ -984,7 +990,9 @@ Public Class clXLS_CarichiEstivi
         ' The file name is fixed in New, so every run replaces the previous report in folderTemp.
         ' The workbook is saved, closed and its engine disposed before the file is handed to
         ' ApriFile_XLS.
+        Err.Clear()
         workbook.SaveAs(nomeFile)
+        Dim salvato As Boolean = (Err.Number = 0)
         workbook.Close()
         excelEngine.Dispose()
 
@@ -995,7 +1003,7 @@ Public Class clXLS_CarichiEstivi
         End If
 
         'APRI FILE
-        ApriFile_XLS(nomeFile, bloccaCelle)
+        If salvato Then ApriFile_XLS(nomeFile, bloccaCelle)
 
         ' A later Stampa builds and recomputes a fresh calculation instead of reusing this one.
         istanzaProgetto_C = Nothing
