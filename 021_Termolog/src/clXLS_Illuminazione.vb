@@ -119,7 +119,10 @@ Public Class clXLS_Illuminazione
 
         ' The workbook is saved, closed and the engine disposed before ApriFile_XLS opens the
         ' result.
+        Err.Clear()
         workbook.SaveAs(nomeFile)
+        Dim salvataggioFallito As Boolean = (Err.Number <> 0)
+        Dim descrizioneErrore As String = Err.Description
 
         workbook.Close()
         excelEngine.Dispose()
@@ -131,6 +134,14 @@ Public Class clXLS_Illuminazione
             frm.Close()
             frm.Dispose()
             frm = Nothing
+
+        End If
+
+        If salvataggioFallito Then
+
+            MsgBox(descrizioneErrore, MsgBoxStyle.Exclamation)
+            istanzaIlluminazione = Nothing
+            Exit Sub
 
         End If
 
