@@ -237,7 +237,7 @@ Partial Public Class clXLS_Involucro
         Cella = XLS_AggiornaCella(nCol, nRiga)
         sheet.Range(Cella).Text = "TOTALE"
 
-        nCol += 2
+        nCol += 3
 
         'Hviu
         Cella = XLS_AggiornaCella(nCol, nRiga)
@@ -270,14 +270,15 @@ Partial Public Class clXLS_Involucro
         On Error Resume Next
 
         Dim LogTZNR_Interna As IRange = sheet.FindFirst("[LogTInterna]", ExcelFindType.Text) 'boolRISC - boolRAFF - boolZNR_boolSerra
-        nCol_LOG = LogTZNR_Interna.Column
-        nRiga_LOG = LogTZNR_Interna.Row
-        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-        ' Clears the placeholder tag so it does not stay in the report. Its row becomes the first
-        ' data row.
-        sheet.Range(Cella).Text = ""
 
         If Not LogTZNR_Interna Is Nothing Then
+
+            nCol_LOG = LogTZNR_Interna.Column
+            nRiga_LOG = LogTZNR_Interna.Row
+            Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+            ' Clears the placeholder tag so it does not stay in the report. Its row becomes the first
+            ' data row.
+            sheet.Range(Cella).Text = ""
 
             ' SE ZERO SCRIVO ASSENTI ED ESCO
             NRighe = 0
@@ -370,12 +371,13 @@ Partial Public Class clXLS_Involucro
         Dim HasVentilazione As Boolean
 
         Dim LogFattoreCorrezione As IRange = sheet.FindFirst("[LogFattoreCorrezioneScambioTermicoTra]", ExcelFindType.Text) 'boolRISC - boolRAFF
-        nCol_LOG = LogFattoreCorrezione.Column
-        nRiga_LOG = LogFattoreCorrezione.Row
-        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-        sheet.Range(Cella).Text = ""
 
         If Not LogFattoreCorrezione Is Nothing Then
+
+            nCol_LOG = LogFattoreCorrezione.Column
+            nRiga_LOG = LogFattoreCorrezione.Row
+            Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+            sheet.Range(Cella).Text = ""
 
             ' SE ZERO SCRIVO ASSENTI ED ESCO
             NRighe = 0
