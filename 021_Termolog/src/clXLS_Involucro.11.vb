@@ -23,14 +23,14 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = rangeNomeRiferimento.Column
         nRiga_LOG = rangeNomeRiferimento.Row
 
-        Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-
-        ' The marker text is cleared so it does not appear in the printed report.
-        sheet.Range(Cella).Text = ""
-
-        ' Only this check keeps the table from being written when the marker text is not on the
-        ' sheet.
+        ' Only this check keeps the marker cell from being cleared and the table from being
+        ' written when the marker text is not on the sheet.
         If IsNothing(rangeNomeRiferimento) = False Then
+
+            Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
+
+            ' The marker text is cleared so it does not appear in the printed report.
+            sheet.Range(Cella).Text = ""
 
             NRighe = 0
             NRighe = involucroCalcolato.ZoneNON_e_SerreSolari_INV.Count
@@ -48,7 +48,7 @@ Partial Public Class clXLS_Involucro
             End If
 
             nRiga = nRiga_LOG
-            nColonneTabella = 5
+            nColonneTabella = 9
 
             ' Chr(64 + n) turns a column number into its letter, 1 into "A" and 5 into "E". It
             ' only works for columns 1 to 26.
@@ -133,7 +133,7 @@ Partial Public Class clXLS_Involucro
 
         Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
 
-        sheet.Range(Cella).Text = ""
+        If IsNothing(rangeNomeRiferimento) = False Then sheet.Range(Cella).Text = ""
 
         If IsNothing(rangeNomeRiferimento) = False Then
 
