@@ -362,7 +362,7 @@ Partial Public Class clXLS_Involucro
                 For Each Dispersione In ZNR_SERRA.collDispersioni
                     Select Case Dispersione.tipoStrutt
                         Case clProprietaProgetto.E_TIPO_STRUTTURA.Infisso
-                            If clFunzioni_11300.ApportoSolare_dispersioneDiZNRGeneriche_Possibile_e_Incluso(Dispersione) Then StrutturaTrovata = True : Exit For
+                            If Dispersione.Verso_SerraSolare OrElse clFunzioni_11300.ApportoSolare_dispersioneDiZR_Possibile_e_Incluso(Me.progettoCorrente, Dispersione, boolRISC) Then StrutturaTrovata = True : Exit For
                     End Select
                 Next
                 If StrutturaTrovata Then
