@@ -97,7 +97,7 @@ Partial Public Class clXLS_Involucro
         Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
         ' Clears the tag text so the marker does not stay in the report when no row is written
         ' over it.
-        sheet.Range(Cella).Text = ""
+        If Not tX Is Nothing Then sheet.Range(Cella).Text = ""
         If Not tX Is Nothing Then
 
             ' This counting pass must use the same filter as the writing pass below. Otherwise the
@@ -196,7 +196,7 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = tX.Column
         nRiga_LOG = tX.Row
         Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-        sheet.Range(Cella).Text = ""
+        If Not tX Is Nothing Then sheet.Range(Cella).Text = ""
         If Not tX Is Nothing Then
 
             NRighe = 0
@@ -300,7 +300,7 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = tX.Column
         nRiga_LOG = tX.Row
         Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-        sheet.Range(Cella).Text = ""
+        If Not tX Is Nothing Then sheet.Range(Cella).Text = ""
         If Not tX Is Nothing Then
 
             NRighe = 0
@@ -380,7 +380,7 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = tX.Column
         nRiga_LOG = tX.Row
         Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-        sheet.Range(Cella).Text = ""
+        If Not tX Is Nothing Then sheet.Range(Cella).Text = ""
         If Not tX Is Nothing Then
 
             NRighe = 0
@@ -459,7 +459,7 @@ Partial Public Class clXLS_Involucro
         nCol_LOG = tX.Column
         nRiga_LOG = tX.Row
         Cella = XLS_AggiornaCella(nCol_LOG, nRiga_LOG)
-        sheet.Range(Cella).Text = ""
+        If Not tX Is Nothing Then sheet.Range(Cella).Text = ""
         If Not tX Is Nothing Then
 
             NRighe = 0
