@@ -166,11 +166,11 @@ Partial Public Class clXLS_Involucro
                 Else
                     da = ZR.outINV.ultimoGiornoH
                     titolo &= " - Ultimo giorno del periodo di riscaldamento: " & da.Day.ToString & " " & MonthName(da.Month)
-                    ' Moving one day past the last day makes the row loop below run through the
-                    ' last day itself plus the first day after the season. If the last day is 15
-                    ' April, rows cover 1–16 April; if it is 31 March, only one row, 1 April, is
-                    ' written.
-                    da = DateAdd(DateInterval.Day, 1, da)
+                    ' Moving one day past the last day, when that day is in the same month, makes
+                    ' the row loop below run through the last day itself plus the first day after
+                    ' the season. If the last day is 15 April, rows cover 1–16 April; if it is 31
+                    ' March, rows cover 1–31 March.
+                    If DateAdd(DateInterval.Day, 1, da).Month = da.Month Then da = DateAdd(DateInterval.Day, 1, da)
                 End If
             Else
                 If boolInizio Then
@@ -179,7 +179,7 @@ Partial Public Class clXLS_Involucro
                 Else
                     da = ZR.outINV.ultimoGiornoC
                     titolo &= " - Ultimo giorno del periodo di raffrescamento:" & da.Day.ToString & " " & MonthName(da.Month)
-                    da = DateAdd(DateInterval.Day, 1, da)
+                    If DateAdd(DateInterval.Day, 1, da).Month = da.Month Then da = DateAdd(DateInterval.Day, 1, da)
                 End If
             End If
             ' mm and dd are zero-based indexes into the per-month and per-day gamma arrays.
