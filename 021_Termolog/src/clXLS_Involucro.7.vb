@@ -317,14 +317,16 @@ Partial Public Class clXLS_Involucro
             Else
                 ciclo_VentilazioneServizio = ciclo_Locale.collVentilazione_Servizi.FindBy_Servizio(clLocale_Ventilazione_Servizio.E_Servizio_Ventilazione.Raffrescamento)
             End If
-            ' And evaluates both sides, so collPortateIndirette is read even when the flag is
-            ' False. This check counts indirect flows of any type, while the loop below writes
-            ' only NUMERICA ones. If every flow is non-numeric, no row is added and "Assenti" is
-            ' not written either.
-            If ciclo_VentilazioneServizio.boolHoPortateIndirette And ciclo_VentilazioneServizio.collPortateIndirette.Count > 0 Then
-                boolLocaleConPortateIndirette = True
-                Exit For
+            ' Only NUMERICA indirect flows count, matching the rows written by the loop below.
+            If ciclo_VentilazioneServizio.boolHoPortateIndirette Then
+                For Each ciclo_PortataIndiretta As clLocale_Ventilazione_PortataIndiretta In ciclo_VentilazioneServizio.collPortateIndirette
+                    If ciclo_PortataIndiretta.Tipologia = Archivi.Edificio.clLocale_Ventilazione_PortataIndiretta.E_Tipologia.NUMERICA Then
+                        boolLocaleConPortateIndirette = True
+                        Exit For
+                    End If
+                Next
             End If
+            If boolLocaleConPortateIndirette Then Exit For
         Next
 
         If boolLocaleConPortateIndirette = False Then
