@@ -250,7 +250,9 @@ Partial Public Class clXLS_Involucro
         EliminoSheetsInutilizzati()
 
         ' Saved before Close. The engine is disposed only after the workbook is closed.
+        Err.Clear()
         workbook.SaveAs(NomeFile_XLS_Output)
+        Dim erroreSalvataggio As String = If(Err.Number <> 0, Err.Description, Nothing)
 
         'chiudo e apro il file
         workbook.Close()
@@ -261,6 +263,11 @@ Partial Public Class clXLS_Involucro
         frm.Dispose()
         ' Lets the status window disappear before the output file is opened.
         System.Windows.Forms.Application.DoEvents()
+
+        If erroreSalvataggio IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show(erroreSalvataggio)
+            Exit Sub
+        End If
 
         ApriFile_XLS(NomeFile_XLS_Output, False)
 
