@@ -144,10 +144,10 @@ Partial Public Class ctrAbacoPonti_Lombardia
             Case PonteTermicoLombardo.E_TIPO_PONTE.CAR11_BIS, PonteTermicoLombardo.E_TIPO_PONTE.CAR11_BIS_, PonteTermicoLombardo.E_TIPO_PONTE.CAR11_QUATER_
                 Panel_COP.Visible = True
                 Panel_COP_1.Visible = True
-                ' Only the lambda field is set here. txt_TRAVE_Liso_Tr keeps whatever Enabled
-                ' state the last CAR48 to CAR53 choice left, because nothing resets it at the
-                ' start.
+                ' Both beam insulation fields are set here, because nothing resets their Enabled
+                ' state at the start and the last CAR48 to CAR53 choice may have disabled them.
                 txt_TRAVE_Lambda_iso_trave.Enabled = True
+                txt_TRAVE_Liso_Tr.Enabled = True
             Case PonteTermicoLombardo.E_TIPO_PONTE.PIN6, PonteTermicoLombardo.E_TIPO_PONTE.PIN7, PonteTermicoLombardo.E_TIPO_PONTE.PIN8, PonteTermicoLombardo.E_TIPO_PONTE.PIN9
                 Panel_PIN.Visible = True
             Case PonteTermicoLombardo.E_TIPO_PONTE.BAL9_INT, PonteTermicoLombardo.E_TIPO_PONTE.BAL9_INT_SPORG, PonteTermicoLombardo.E_TIPO_PONTE.BAL9_MED, PonteTermicoLombardo.E_TIPO_PONTE.BAL9_MED_SPORG
