@@ -378,7 +378,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
         Dim Max() As String = errore.Split(vbCr)
         For i = 0 To Max.Length - 1
             Max(i) = Max(i).Replace("Spil And Spil", " Spil ")
-            Max(i) = Max(i).Replace("ltr And ltr", " Spil ")
+            Max(i) = Max(i).Replace("ltr And ltr", " ltr ")
             ' Doubled names are collapsed first, so the shorter replacements below act on a single
             ' occurrence.
             Max(i) = Max(i).Replace("lambdaeqv And lambdaeqv", " lambdaeqv ")
