@@ -385,9 +385,9 @@ Partial Public Class ctrAbacoPonti_Lombardia
                 If LTel <= 0 Then txtSER_LTel.BackColor = Color.Red
                 If lambda_TEL <= 0 Then txtSER_LambdaTel.BackColor = Color.Red
 
-                ' Only LTel gates the calculation. A zero lambda_TEL is marked red yet still
-                ' reaches the division, where LTel / 0 gives Infinity and UTEL becomes 0.
-                If LTel > 0 Then
+                ' Both LTel and lambda_TEL gate the calculation, so a field marked red skips
+                ' it.
+                If LTel > 0 And lambda_TEL > 0 Then
                     S = CaricaOpaca(Me.cmbStru1)
                     If Not S Is Nothing Then
 
@@ -589,7 +589,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
         If plambdaCutOff <= 0 Then plambdaCutOff = 0.07
 
         Select Case pCasoScelto
-            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SenzaSpallinaSenzaIso, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaIsoSenzaIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaSenzaIsoSenzaIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaNessunaIsoControtelaio
+            Case TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SenzaSpallinaSenzaIso, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaIsoSenzaIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaSenzaIsoSenzaIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaNessunaIsoControtelaio, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SenzaSpallinaIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaIsoIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaSenzaIsoIsoNelMuro, TERMOLOG.Archivi.Elementi.PonteTermicoLombardo.E_TIPO_PONTE.ASP_SpallinaIsoControtelaio
 
 
                 S = CaricaOpaca(Me.cmbStru1)
