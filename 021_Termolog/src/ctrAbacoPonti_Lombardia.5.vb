@@ -144,7 +144,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
                         ' Only Lpil - Liso is taken at lambda_PIL here, and the insulation layer
                         ' of thickness Liso uses the wall's LambdaISO. For example, Lpil 0.30 and
                         ' Liso 0.05 leave 0.25 m at lambda_PIL.
-                        If Lpil > 0 Then
+                        If Lpil > 0 And LambdaISO > 0 Then
                             'verifichiamo la trasmittanza dell'isolante posizionato dentro alla struttura.
                             Upil = 1 / (Rsi + (Lpil - Liso) / lambda_PIL + Liso / LambdaISO + Rse)
 

@@ -116,7 +116,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
                         ' False, so Calcolo_Avvisa runs with an empty message.
                         lpil -= sdabateriscolopil
 
-                        If lpil > 0 Then
+                        If lpil > 0 And lambdaiso > 0 Then
                             upil = 1 / (rsi + (lpil / lambdapil) + (sdabateriscolopil / lambdaiso) + rse)
                             upar = 1 / (rsi + (lpar / lambdaeq) + (IIf(lambdaiso > 0, (liso / lambdaiso), 0)) + rse)
 
@@ -429,7 +429,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
                         sdabateriscolopil = sdabateriscolopil * Math.Sqrt(2)
                         lpil -= sdabateriscolopil
 
-                        If lpil > 0 Then
+                        If lpil > 0 And lambdaiso > 0 Then
                             upil = 1 / (rsi + (lpil / lambdapil) + (sdabateriscolopil / lambdaiso) + rse)
                             upar = 1 / (rsi + (lpar / lambdaeq) + (IIf(lambdaiso > 0, (liso / lambdaiso), 0)) + rse)
 
