@@ -120,8 +120,8 @@ Partial Public Class ctrAbacoPonti_Lombardia
                     PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_IN, PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_IN_No_INTONACO,
                     PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_OUT
 
-                ' This overwrite runs before txt_TRAVE_Liso_Tr is read just below, so for these
-                ' two cases LisoTRAVE takes the current Liso.
+                ' This overwrite runs before txt_TRAVE_Liso_Tr is read just below; for these two
+                ' cases LisoTRAVE is set again to Liso once the layer has been loaded.
                 If pCasoScelto = PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_IN_No_INTONACO Or pCasoScelto = PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_OUT Then
                     txt_TRAVE_Lambda_iso_trave.Value = txt_TRAVE_lambda_trave.Value
                     txt_TRAVE_Liso_Tr.Value = Liso
@@ -145,6 +145,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
                         If pCasoScelto = PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_IN_No_INTONACO Or pCasoScelto = PonteTermicoLombardo.E_TIPO_PONTE.SOLAIO_TRAVE_PILASTRO_OUT_RC_OUT Then
                             txt_TRAVE_Lambda_iso_trave.Value = txt_TRAVE_lambda_trave.Value
                             txt_TRAVE_Liso_Tr.Value = Liso
+                            LisoTRAVE = Liso
                         End If
 
                         lambdaOpaque = pStrato.Spessore / 1000 - Liso
@@ -153,7 +154,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
                         ' The beam-insulation term divides by the wall layer's lambdaISO, not by
                         ' txt_TRAVE_Lambda_iso_trave. Example: 0.1 + 0.30 / 2.0 + 0.05 / 0.04 +
                         ' 0.04 = 1.54, so Utr ≈ 0.649, and with Upar 0.388, U* ≈ 1.67.
-                        Utr = 1 / (Rsi + pSpessoreIsoTrave / Ltr + LisoTRAVE / lambdaISO + Rse)
+                        Utr = 1 / (Rsi + pSpessoreIsoTrave / Ltr + IIf(lambdaISO > 0, LisoTRAVE / lambdaISO, 0) + Rse)
                         Upar = 1 / (Rsi + lambdaOpaque / Lambdaeq + IIf(lambdaISO > 0, Liso / lambdaISO, 0) + Rse)
 
                         Ustar = Utr / Upar
@@ -437,9 +438,8 @@ Partial Public Class ctrAbacoPonti_Lombardia
 
                         Lambdaeq = pStrato.LambdaEq(pIndice)
                         lambdaISO = pStrato.LambdaISO(Liso, pIndice)
-                        ' If this box is blank, the failed conversion leaves LambdaIsoTrave 0.
-                        ' LisoTRAVE / 0 then gives Infinity and Utr becomes 0 instead of raising
-                        ' an error.
+                        ' If this box is blank, the failed conversion leaves LambdaIsoTrave 0 and
+                        ' the calculation below is skipped.
                         LambdaIsoTrave = CDbl(txt_TRAVE_Lambda_iso_trave.Value)
 
                         lambdaOpaque = pStrato.Spessore / 1000 - Liso
@@ -449,7 +449,7 @@ Partial Public Class ctrAbacoPonti_Lombardia
                         ' - 0.06 = 0.24 m, giving 0.1 + 0.24 / 2.0 + 0.06 / 0.04 + 0.04 = 1.76, so
                         ' Utr ≈ 0.568.
                         Dim LTR_ISO_TRAVE As Double = Ltr - LisoTRAVE
-                        If LTR_ISO_TRAVE > 0 Then
+                        If LTR_ISO_TRAVE > 0 And LambdaIsoTrave > 0 Then
 
                             Utr = 1 / (Rsi + (LTR_ISO_TRAVE) / lambdaTrave + LisoTRAVE / LambdaIsoTrave + Rse)
                             Upar = 1 / (Rsi + lambdaOpaque / Lambdaeq + IIf(lambdaISO > 0, Liso / lambdaISO, 0) + Rse)
