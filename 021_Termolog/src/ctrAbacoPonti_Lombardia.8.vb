@@ -338,9 +338,9 @@ Partial Public Class ctrAbacoPonti_Lombardia
                 ltr = CDbl(Me.txt_balcone_lambda_trave.Value)
                 IsoSupL = CDbl(Me.txt_balcone_liso_balcone.Value)
                 LambdaIsoSup = CDbl(Me.txt_balcone_lambda_iso_balcone.Value)
-                ' Both the beam conductivity and the secondary insulant thickness must be
-                ' positive; otherwise nothing is computed.
-                If ltr > 0 And IsoSupL > 0 Then
+                ' The beam conductivity and the secondary insulant thickness and conductivity must
+                ' be positive; otherwise nothing is computed.
+                If ltr > 0 And IsoSupL > 0 And LambdaIsoSup > 0 Then
                     opacaS = CaricaOpaca(Me.cmbStru1)
                     If Not opacaS Is Nothing Then
 
