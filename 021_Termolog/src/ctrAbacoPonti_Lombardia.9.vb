@@ -157,19 +157,19 @@ Partial Public Class ctrAbacoPonti_Lombardia
 
         rw += 1
         gridRisultati(rw, 1).Text = "• Lsol"
-        gridRisultati(rw, 2).Text = (opa1.Spessore() / 1000.0).ToString(FormatL)
+        gridRisultati(rw, 2).Text = Lsol.ToString(FormatL)
         gridRisultati(rw, 3).Text = " m"
 
         Select Case pCasoScelto
 
-            Case E_TIPO_PONTE.NTSE500, E_TIPO_PONTE.NTSE500B
+            Case E_TIPO_PONTE.NTSE501, E_TIPO_PONTE.NTSE501B
 
                 rw += 1
                 gridRisultati(rw, 1).Text = "• L'"
                 gridRisultati(rw, 2).Text = Dparete.ToString(FormatL)
                 gridRisultati(rw, 3).Text = " m"
 
-            Case E_TIPO_PONTE.NTSE500C
+            Case E_TIPO_PONTE.NTSE501C
 
                 rw += 1
                 gridRisultati(rw, 1).Text = "• L'"
