@@ -1241,7 +1241,7 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
             Next i
         End If
         If Me.cmbStru2.Enabled Then
-            For i As Integer = 0 To Me.cmbStru2.Items.Count - 2
+            For i As Integer = 0 To Me.cmbStru2.Items.Count - 1
                 If CType(Me.cmbStru2.Items(i), Opaca).Id = pPonteSvizzero.IdStruttura2 Then
                     Me.cmbStru2.SelectedIndex = i
                     Exit For
@@ -1370,6 +1370,9 @@ Partial Public Class ctrAbacoPonti_SuisseEnergie
         ' A vertical arm and then a horizontal arm, each vole pixels on either side of the point.
         e.Graphics.DrawLine(P, op.X, op.Y + vole, op.X, op.Y - vole)
         e.Graphics.DrawLine(P, op.X + vole, op.Y, op.X - vole, op.Y)
+        P.Dispose()
+        brush.Dispose()
+        stringFormat.Dispose()
 
     End Sub
 
