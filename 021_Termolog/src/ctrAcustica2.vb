@@ -148,7 +148,11 @@ Public Class ctrAcustica2
                 ' Str always writes a period as decimal separator and a leading space for
                 ' non-negative numbers, hence Trim. New_Load reads it back with Val, which also
                 ' expects a period, so the value does not depend on regional settings.
-                cm = cm & Str(CDbl(txtAreaColla.Text)).Trim & "|"
+                If txtAreaColla.Text.Trim = "" Then
+                    cm = cm & "|"
+                Else
+                    cm = cm & Str(CDbl(txtAreaColla.Text)).Trim & "|"
+                End If
                 cm = cm & cmbRivestimento.SelectedIndex.ToString() & "|"
                 cm = cm & cmbResiliente.SelectedIndex.ToString() & "|"
                 If txtRigidità.Text.Trim = "" Then
@@ -1121,6 +1125,8 @@ Public Class ctrAcustica2
                 ' From index 3 on the Ln,w list holds user formulas: 3 is FormuleUtenteLnw(0).
                 Dim conta = 3
                 formulaUtente = FormuleUtenteLnw(cmbFormuleLnw.SelectedIndex - conta)
+                spes = txtd.Text
+                interca = txte.Text
                 txtlnw.Text = Formula.Calcola(formulaUtente, Massa, spes, interca).ToString("0.0")
 
             End If
@@ -1199,6 +1205,7 @@ Public Class ctrAcustica2
         On Error Resume Next
         Dim p As New frmFormule(Programma.Nome_db)
         p.ShowDialog()
+        p.Dispose()
         RiempiComboFormuleRw(cmbFormuleRw, cmbFormuleLnw)
 
 

@@ -1,0 +1,38 @@
+Imports System.Reflection
+Imports TERMOLOG.Archivi
+Imports Xunit
+
+' Issue 88 (F): the report's annex choices, a wall's acoustic parameters and the bills' year buttons.
+Public Class Issue88FTests
+
+    Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Campo(o As Object, nome As String) As Object
+        Dim p = o.GetType().GetProperty(nome, Tutti)
+        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nome, Tutti).GetValue(o))
+    End Function
+
+    ' A wall's Rw by relation with the glue area left empty: saved and reopened, the insulation type and the empty
+    ' stiffness come back in their own boxes.
+    <Fact> Sub Acustica_con_area_colla_vuota_si_riapre_con_i_campi_al_loro_posto()
+        Dim s As New Global.TERMOLOG.Archivi.Elementi.Opaca
+        For Each l In {(2, 250.0F, 1800.0F), (1, 100.0F, 30.0F), (1, 10.0F, 1500.0F), (0, 0F, 0F)}
+            s.Materiali.Add(New Global.TERMOLOG.Archivi.Elementi.Materiale With {.Tipo = l.Item1, .Spessore = l.Item2, .Ro = l.Item3})
+        Next
+        Using c As New Termolog.ctrAcustica2
+            c.New_Load(s, False)
+            c.TipoDiCalcoloRw = Global.TERMOLOG.Archivi.Elementi.BaseAcustica.ETIPOCALCOLO.CORRELAZIONI
+            CType(Campo(c, "txtAreaColla"), System.Windows.Forms.TextBox).Text = ""
+            CType(Campo(c, "txtRigidità"), System.Windows.Forms.TextBox).Text = ""
+            CType(Campo(c, "cmbTipoIsol"), System.Windows.Forms.ComboBox).SelectedIndex = 1
+            c.Registra()
+            s.DatiAcustici = c.DatiAcustici
+        End Using
+        Using c As New Termolog.ctrAcustica2
+            c.New_Load(s, False)
+            Assert.Equal(1, CType(Campo(c, "cmbTipoIsol"), System.Windows.Forms.ComboBox).SelectedIndex)
+            Assert.Equal("0", CType(Campo(c, "txtRigidità"), System.Windows.Forms.TextBox).Text)
+        End Using
+    End Sub
+
+End Class
