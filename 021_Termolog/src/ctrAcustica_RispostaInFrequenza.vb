@@ -130,7 +130,7 @@ Public Class ctrAcustica_RispostaInFrequenza
 
     Public Sub CalcolaRispostaInFrequenza(ByVal silente As Boolean)
         On Error Resume Next
-        Dim r0(15) As Double
+        Dim r0(16) As Double
         Dim nXij As Double
         Dim r0ij As Double
         Dim ms As Double
@@ -234,6 +234,7 @@ Public Class ctrAcustica_RispostaInFrequenza
         Next
         ' Ottave True maps to index 0 (octaves), False to index 1 (third-octaves).
         Me.cmbTipoBande.SelectedIndex = IIf(Me.DatiAcustici.Ottave = True, 0, 1)
+        Me.InitGridBande()
 
         Me.Calcolo()
 
@@ -584,8 +585,10 @@ Public Class ctrAcustica_RispostaInFrequenza
         '
         ''disegna grafico
         '
+        Dim vecchiaImmagine As Image = pctGrafico.Image
         b = New Bitmap(pctGrafico.Width, pctGrafico.Height)
         pctGrafico.Image = b
+        If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         g = Graphics.FromImage(b)
         g.Clear(Color.White)
 
@@ -603,6 +606,9 @@ Public Class ctrAcustica_RispostaInFrequenza
         ' Margins are 40 px left, 20 px top and bottom, and 20 px right; a 400 × 300 box gives
         ' Rectangle(40, 20, 340, 260).
         Me.Acustica_Disegna_Diagramma(g, New Rectangle(x_i, dy, width - dx * 1.5, h))
+        g.Dispose()
+        pDiagramma.AsseX.Grafica.Fonto.Dispose()
+        pDiagramma.AsseY.Grafica.Fonto.Dispose()
 
     End Sub
 
