@@ -30,9 +30,10 @@ Public Class ctrAllegatiRelazione
         modificato = False
 
         chkRelEn_Isolamento.Checked = prog.L10_stampa_Isolamento
-        ' These two boxes always start as shown here, whatever the project saved for them.
+        ' The U check always starts on, as clStampaIsolamento also sets it for the new print; the
+        ' distribution details start from the value the project saved.
         chkRelEn_IsolamentoMostraVerificaU.Checked = True
-        chkRelEn_DettagliIsolamentoDistribuzione.Checked = False
+        chkRelEn_DettagliIsolamentoDistribuzione.Checked = prog.L10_stampa_DettagliIsolamentoDistribuzione
         chkRelEn_StruttureOpache.Checked = prog.L10_stampa_StruttureOpache
         ' One box stands for four saved flags and is checked if any of them is set. On saving, all
         ' four get the same value.

@@ -12,6 +12,16 @@ Public Class Issue88FTests
         Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nome, Tutti).GetValue(o))
     End Function
 
+    ' A project saved with the distribution details of the pipe insulation on: the annex panel opens with them on and
+    ' saves them on again.
+    <Fact> Sub Allegati_relazione_tengono_i_dettagli_di_distribuzione_salvati()
+        ClGlobal.prog = New clProgetto With {.L10_stampa_DettagliIsolamentoDistribuzione = True}
+        Using c As New Termolog.ctrAllegatiRelazione
+            c.Salva_Dati_DiProgetto()
+        End Using
+        Assert.True(ClGlobal.prog.L10_stampa_DettagliIsolamentoDistribuzione)
+    End Sub
+
     ' A wall's Rw by relation with the glue area left empty: saved and reopened, the insulation type and the empty
     ' stiffness come back in their own boxes.
     <Fact> Sub Acustica_con_area_colla_vuota_si_riapre_con_i_campi_al_loro_posto()
