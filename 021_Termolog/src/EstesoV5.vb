@@ -369,9 +369,8 @@ Partial Public Class EstesoV5
                     sb.AppendLine(" • Intervento migliorativo [" + GliScenariScelti_Legge90.Item(i).Descrizione + "]: lo scenario non è stato calcolato")
                 Else
                     ' Both values are rounded to 2 decimals, so 85.004 against 85.001 compares as
-                    ' 85.00 to 85.00 and passes. Only a strictly greater value is reported, so an
-                    ' equal one passes.
-                    If (Math.Round(GliScenariScelti_Legge90.Item(i).EpTot2, 2)) > (Math.Round(epgl_nren, 2)) Then
+                    ' 85.00 to 85.00 and is reported: an equal value is reported too.
+                    If (Math.Round(GliScenariScelti_Legge90.Item(i).EpTot2, 2)) >= (Math.Round(epgl_nren, 2)) Then
                         sb.AppendLine(" • Intervento migliorativo [" + GliScenariScelti_Legge90.Item(i).Descrizione + "]: l' EPgl,nren dell'intervento deve essere minore dello stato fatto")
                     End If
 

@@ -99,12 +99,12 @@ Partial Public Class ctrApeHtml
             unitaImmobiliare = ClGlobal.edificio.UnitàImmobiliari.Find(CENED20.ClCENED_Plus_2_0.GetLastGUID())
             If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
                 guidUnitaAttivaPerRec = ClGlobal.edificio.GUID
-            Else
+            ElseIf Not IsNothing(unitaImmobiliare) Then
                 guidUnitaAttivaPerRec = unitaImmobiliare.GUID
             End If
             ' This runs after the heating choice so that a single-unit export always matches
             ' on the unit's GUID.
-            If CENED20.ClCENED_Plus_2_0.EsportaSoloUI Then guidUnitaAttivaPerRec = unitaImmobiliare.GUID
+            If CENED20.ClCENED_Plus_2_0.EsportaSoloUI AndAlso Not IsNothing(unitaImmobiliare) Then guidUnitaAttivaPerRec = unitaImmobiliare.GUID
 
         End If
 
@@ -124,8 +124,8 @@ Partial Public Class ctrApeHtml
                     erroriTrovati.ErroriEsterni.Add(New APE_Validazione_Errore("Raccomandazioni", APE_Validazione_Errore.E_APE_Validazione_Errore.VALIDAZIONE_ESTERNA, "L'intervento " & scenari(i).Descrizione & " non è stato calcolato, torna nel menu Raccomandazioni ed esegui il calcolo"))
                 Else
                     ' Both indexes are rounded to two decimals before comparing. 85.004
-                    ' against 85.001 gives 85.00 on both sides and adds no error.
-                    If Math.Round(scenari(i).EpTot2, 2) > Math.Round(outputXML.Ep_gl_nren, 2) Then erroriTrovati.ErroriEsterni.Add(New APE_Validazione_Errore("Raccomandazioni", APE_Validazione_Errore.E_APE_Validazione_Errore.VALIDAZIONE_ESTERNA, "L'Epgl,nren dell'intervento " & scenari(i).Descrizione & " è superiore o uguale a quello dello stato di fatto. Ritorna nel menu Raccomandazioni e controlla di aver modellato e calcolato correttamente l'intervento. Devi sempre proporre interventi che abbassano il valore numerico dell’Indice di prestazione non rinnovabile"))
+                    ' against 85.001 gives 85.00 on both sides and adds an error.
+                    If Math.Round(scenari(i).EpTot2, 2) >= Math.Round(outputXML.Ep_gl_nren, 2) Then erroriTrovati.ErroriEsterni.Add(New APE_Validazione_Errore("Raccomandazioni", APE_Validazione_Errore.E_APE_Validazione_Errore.VALIDAZIONE_ESTERNA, "L'Epgl,nren dell'intervento " & scenari(i).Descrizione & " è superiore o uguale a quello dello stato di fatto. Ritorna nel menu Raccomandazioni e controlla di aver modellato e calcolato correttamente l'intervento. Devi sempre proporre interventi che abbassano il valore numerico dell’Indice di prestazione non rinnovabile"))
                     ' Payback is rounded to one decimal first. 0.04 becomes 0.0 and sets
                     ' ErroreTR0, and 99.95 becomes 100.0 and sets ErroreTR99 on the next line.
                     ' Both are warnings kept out of the error lists, and Lombardy skips both.
@@ -305,7 +305,7 @@ Partial Public Class ctrApeHtml
                 Dim carNonAmmessi As String = ""
                 If Strumenti.ControlliStringhe.EsistonoCaratteriVietati(Me.istanzaAPE.generali.codiceIdentificativo, carNonAmmessi) Then erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("codiceIdentificativo", APE_Validazione_Errore.E_APE_Validazione_Errore.VALORE_TROPPO_GRANDE, "Il carattere " & carNonAmmessi & " non è ammesso"))
             End If
-            If Not lombardia AndAlso Not isTN AndAlso IsNothing(Me.istanzaAPE.generali.validoFino) AndAlso Me.istanzaAPE.generali.validoFino < New Date(1900, 1, 1) Then
+            If Not lombardia AndAlso Not isTN AndAlso (IsNothing(Me.istanzaAPE.generali.validoFino) OrElse Me.istanzaAPE.generali.validoFino < New Date(1900, 1, 1)) Then
                 erroriTrovati.ErroriPagina1.Add(New APE_Validazione_Errore("validoFino", APE_Validazione_Errore.E_APE_Validazione_Errore.NON_COMPILATO, ""))
             End If
         End If

@@ -164,9 +164,9 @@ Partial Public Class Attestato
                             txt.AppendLine($" • Intervento migliorativo [{GliScenariScelti_Legge90(index).Descrizione}]: lo scenario non è stato calcolato")
                         Else
                             ' Both values are rounded to two decimals before they are compared, so
-                            ' an equal rounded value passes. For example, 85.004 and 85.001 both
-                            ' become 85.00, and nothing is reported.
-                            If Math.Round(GliScenariScelti_Legge90(index).EpTot2, 2) > Math.Round(epgl_nren, 2) Then
+                            ' an equal rounded value is reported too. For example, 85.004 and 85.001
+                            ' both become 85.00, and the scenario is reported.
+                            If Math.Round(GliScenariScelti_Legge90(index).EpTot2, 2) >= Math.Round(epgl_nren, 2) Then
                                 txt.AppendLine($" • Intervento migliorativo [{GliScenariScelti_Legge90(index).Descrizione}]: l' EPgl,nren dell'intervento deve essere minore dello stato fatto")
                             End If
                         End If
