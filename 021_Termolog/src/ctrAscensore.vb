@@ -407,6 +407,7 @@ Public Class ctrAscensore
         If forma.ShowDialog() <> DialogResult.None Then
             cmbDestinazioneUso.SelectedIndex = CInt(forma.Scelta)
         End If
+        forma.Dispose()
     End Sub
 
 #End Region
