@@ -102,6 +102,7 @@ Public Class ctrBeneficiari
 
         End If
         Mostra()
+        Me.Modificato = True
         RaiseEvent Ev_Modificato()
     End Sub
     Private Sub Modifica()
@@ -115,6 +116,7 @@ Public Class ctrBeneficiari
         End If
 
         Mostra()
+        Me.Modificato = True
         RaiseEvent Ev_Modificato()
     End Sub
 #End Region
@@ -173,7 +175,7 @@ Public Class ctrBeneficiari
     End Sub
 
     Private Sub LogicalHighlighted1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LogicalHighlighted1.Click
-        Nuovo()
+        butNuovo.PerformClick()
     End Sub
 #End Region
 End Class
