@@ -4,6 +4,7 @@ Imports Syncfusion.GridHelperClasses
 Imports TERMOLOG.Archivi
 Imports TXTextControl
 Imports System.IO
+Imports System.Linq
 Imports TERMOLOG.Archivi.DIAGNOSI
 Imports TERMOLOG.Strumenti
 
@@ -504,7 +505,7 @@ Public Class ctrBollette
         Me.gridBollette.BeginUpdate()
 
         Dim gridrange As GridRangeInfo
-        For Each gridrange In SelectedGridRangeInfoList
+        For Each gridrange In SelectedGridRangeInfoList.Cast(Of GridRangeInfo)().OrderByDescending(Function(r) Math.Min(r.Top, r.Bottom)).ToList()
             Dim i As Integer
             Dim y As Integer
 
@@ -1276,7 +1277,9 @@ Public Class ctrBollette
 
         Dim w As Integer = Me.gridBollette.Width - 5 - SystemInformation.VerticalScrollBarWidth
         For i As Integer = 0 To Me.gridBollette.ColCount - 1
-            w = w - Me.gridBollette.ColWidths(i)
+            If Not Me.gridBollette.GetColHidden(i) Then
+                w = w - Me.gridBollette.ColWidths(i)
+            End If
         Next
         If w < 100 Then w = 100
 
@@ -1648,12 +1651,22 @@ Public Class ctrBollette
             annoRiferimento = CDate(Me.gridBollette(i, 2).CellValue).Year
             If a = annoRiferimento Then
                 Me.gridBollette(i, 1).CellValue = includereloescludere
+                If includereloescludere Then
+                    Me.gridBollette.RowStyles(i).TextColor = Color.Black
+                Else
+                    Me.gridBollette.RowStyles(i).TextColor = Color.Gray
+                End If
             End If
         Next
 
         Me.gridBollette.EndUpdate()
+        Me.gridBollette.Refresh()
 
         Me.SistemaLColonne()
+
+        Me.Registra2(False)
+        Me.Grafico()
+        Me.CalcolaCostoMedioAnnuo()
 
     End Sub
 

@@ -45,4 +45,22 @@ Public Class Issue88FTests
         End Using
     End Sub
 
+    ' Three bills of 2024, 100 each: the 2024 year button excludes them all, so the bills kept (and their yearly mean)
+    ' count none of them.
+    <Fact> Sub Bollette_il_pulsante_dell_anno_le_esclude_e_aggiorna_il_totale()
+        Dim bollette As New DIAGNOSI.clBollette
+        For m = 1 To 3
+            bollette.Add(New DIAGNOSI.clBolletta With {.Dal = New Date(2024, m, 1), .Al = New Date(2024, m, 1).AddMonths(1).AddDays(-1), .Consumo1 = 100})
+        Next
+        Using c As New Termolog.ctrBollette With {.Bollette = bollette}
+            c.New_Load(IO.Path.GetTempPath())
+            Dim pulsante = CType(Campo(c, "ButtonX1"), DevComponents.DotNetBar.ButtonX)
+            Assert.Equal(2024, CInt(pulsante.Tag))
+            GetType(Termolog.ctrBollette).GetMethod("buttonx1_LinkClicked", Tutti).Invoke(c, {pulsante, EventArgs.Empty})
+            Assert.Equal(3, c.Bollette.Count)
+            Assert.True(c.Bollette.All(Function(b) b.Esclusa))
+            Assert.Equal(0.0, c.Bollette.consumoMedioAnnuo)
+        End Using
+    End Sub
+
 End Class
