@@ -160,8 +160,8 @@ Public Class ctrCentraliBollette
             categorie.Add(E_CATEGORIA.ENERGIA_ELETTRICA)
         End If
 
-        unitaMisura = "kWh"
         For i As Integer = 0 To 11
+            unitaMisura = "kWh"
             oNodo = New Node
             Select Case i
                 Case 0
@@ -407,6 +407,7 @@ Public Class ctrCentraliBollette
         If f.ShowDialog = DialogResult.OK AndAlso c IsNot Nothing Then
             c.Importa(f.bollette)
         End If
+        f.Dispose()
     End Sub
     Private Sub Bollette_Bulk(oggetto As ctrBollette)
         On Error Resume Next
@@ -553,7 +554,6 @@ Public Class ctrCentraliBollette
             AdvTree1.EndUpdate()
             AdvTree1.Refresh()
         End If
-        AdvTree1.EndUpdate()
 
         RaiseEvent Aggiornato(Me, e)
     End Sub
