@@ -77,8 +77,7 @@ Public Class ctrConfrontaConfronta
     ''' Index map shared by CaricaDati, the carrier header and the carrier rows: 0 biomassa solida,
     ''' 1 energia elettrica, 2 gas, 3 gasolio, 4 GPL, 5 olio combustibile, 6 teleriscaldamento, 7
     ''' teleraffrescamento, 8 carbone, 9 rifiuti, 10 biomassa liquida o gassosa. Index 11 is never
-    ''' read. In this class a flag is only ever set to True, so a carrier seen in one comparison
-    ''' keeps its column in the comparisons built after it.
+    ''' read. CaricaDati clears every flag before setting them for the current comparison.
     ''' </summary>
     Dim vettoriPresenti(11) As Boolean
     Public Sub New()
@@ -952,6 +951,7 @@ Public Class ctrConfrontaConfronta
         ' The dictionaries are cleared so that a repeated call does not try to add the same keys
         ' again.
         dispersioni.Clear()
+        Array.Clear(vettoriPresenti, 0, vettoriPresenti.Length)
 
         Dim obj As clSalvataggio_Involucro_2013
         Dim quantoCalcolato As clGlobal.E_QUANTO_CALCOLO
