@@ -65,6 +65,7 @@ Partial Public Class ctrConfrontaIntervento
                 ' Cancelling leaves before WriteOnDB, so nothing is saved. The four lists have
                 ' already been emptied by then.
                 If FRM.ShowDialog() <> DialogResult.OK Then
+                    FRM.Dispose()
                     Exit Sub
                 End If
             End If
@@ -92,6 +93,7 @@ Partial Public Class ctrConfrontaIntervento
 
             collCreate.Add(Precalc)
         Next
+        If FRM IsNot Nothing Then FRM.Dispose()
         'salvo
         collCreate.WriteOnDB(Programma.Nome_dbRelazioneCorrente(pFolderTemp))
         'ricarico
@@ -281,6 +283,7 @@ Partial Public Class ctrConfrontaIntervento
                 If FRM.HoRegistrato_Cancellato_Qualcosa Then
                     NomeNuovaStruttura = FRM.txtNome.Text
                 End If
+                FRM.Dispose()
 
             ElseIf Strutture_SimulaCmbTipo() = E_CMBTIPO.Serramento Then
 
@@ -291,6 +294,7 @@ Partial Public Class ctrConfrontaIntervento
                 If FRM.HoRegistrato_Cancellato_Qualcosa Then
                     NomeNuovaStruttura = FRM.txtNome.Text
                 End If
+                FRM.Dispose()
             End If
             Strutture_RicaricaCombo(NomeNuovaStruttura)
             Archivi.clDati.AggiornaDati_Comune_Zone_Strutture(pFolderTemp, pProgettoCorrente, True)
