@@ -150,9 +150,9 @@ Partial Public Class ctrConfrontaIntervento
 
         objFileDialog.InitialDirectory = Strumenti.Programma.Folder_Progetti
 
-        ' Ctrl alone with a last file recorded, or Shift alone, starts the dialog in the last
+        ' Ctrl alone or Shift alone, with a last file recorded, starts the dialog in the last
         ' file's folder. The projects folder is kept when that folder no longer exists.
-        If (My.Settings.NomeUltimoFile <> "" AndAlso Control.ModifierKeys = Keys.Control) OrElse Control.ModifierKeys = Keys.Shift Then
+        If My.Settings.NomeUltimoFile <> "" AndAlso (Control.ModifierKeys = Keys.Control OrElse Control.ModifierKeys = Keys.Shift) Then
             Dim s As String = IO.Path.GetDirectoryName(My.Settings.NomeUltimoFile)
             If IO.Directory.Exists(s) Then
                 objFileDialog.InitialDirectory = s
