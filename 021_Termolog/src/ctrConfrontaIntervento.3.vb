@@ -239,7 +239,7 @@ Partial Public Class ctrConfrontaIntervento
                 ' estensione stays Nothing.
                 Sostituzione.Estensione = Nothing
             Else
-                If IsNothing(Sostituzione.Estensione) Then Sostituzione.Estensione = New List(Of String)
+                Sostituzione.Estensione = New List(Of String)
 
                 estensione = New List(Of String)
                 If AzioneIntervento = E_AZIONE_INTERVENTO.Esposizione Then

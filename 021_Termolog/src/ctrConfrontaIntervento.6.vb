@@ -20,6 +20,9 @@ Partial Public Class ctrConfrontaIntervento
         ' Layout is suspended so that the many Visible and Location changes are laid out once, at
         ' ResumeLayout. That call is still reached after a skipped error.
         Me.SuspendLayout()
+        ' The stored extent is kept aside: a simulation raised while the combos are set rebuilds
+        ' Estensione from boxes not yet restored.
+        Dim estensioneSalvata As List(Of String) = pSostituzione.Estensione
 
         If TIPO_VERSIONE = Nothing Then PQ.D_Versione_setta(Me.FindForm())
         Dim TipoREN = pTipoREN
@@ -99,6 +102,9 @@ Partial Public Class ctrConfrontaIntervento
                     chkPerOrientamento.Enabled = True
                 End If
 
+                ' While the boxes are restored from the stored extent, no simulation rebuilds it.
+                PanelSimulazione.Tag = "A"
+                Sostituzione.Estensione = estensioneSalvata
                 ' The list is emptied even when Estensione is Nothing. In that case it stays
                 ' empty, and the orientation boxes keep their previous state.
                 Me.listaEstensione.Items.Clear()
@@ -126,6 +132,7 @@ Partial Public Class ctrConfrontaIntervento
                         Next
                     End If
                 End If
+                PanelSimulazione.Tag = ""
 
                 ' Window cost fields apply to window structures and also to every SerramentiVetro
                 ' scenario, whatever the structure type.

@@ -1,0 +1,38 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports TERMOLOG.Archivi
+Imports TERMOLOG.Archivi.Certificazione
+Imports Xunit
+
+' Issue 88 (G): the comparison's measure panels.
+Public Class Issue88GTests
+
+    Private Shared Function Campo(Of T)(o As Object, nome As String) As T
+        Dim f = o.GetType().GetField("_" & nome, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If f IsNot Nothing Then Return CType(f.GetValue(o), T)
+        Return CType(o.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(o), T)
+    End Function
+
+    ''' <summary>A wall replacement on the north and south faces of a SuperBonus project.</summary>
+    Private Shared Function CappottoNordSud() As Sostituzione
+        FinestraPulsantiTests.FinestraConNuovoProgetto()
+        ClGlobal.prog.SuperBonus = True
+        Return New Sostituzione With {.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PARETE,
+            .EstensioneIntervento = Sostituzione.E_AZIONE_INTERVENTO.Esposizione, .Estensione = New List(Of String) From {"N", "S"}}
+    End Function
+
+    ''' <summary>Scenario editor's measure panel: the stored faces come back ticked, and a face unticked leaves the extent.</summary>
+    <Fact> Sub Scenario_esposizione_tolta_esce_dall_estensione()
+        Dim s = CappottoNordSud()
+        Using c As New Termolog.ctrConfrontaIntervento
+            c.TipoREN = Scenario.E_TIPO_REN.REN1
+            c.New_LOAD(ClGlobal.edificio, ClGlobal.edificio.GUID, ClGlobal.prog, ClGlobal.folderTemp, False, False, False, "")
+            c.Sostituzione = s
+            c.Aggiorna()
+            Assert.True(Campo(Of CheckBox)(c, "chkEsposizioneN").Checked)
+            Assert.True(Campo(Of CheckBox)(c, "chkEsposizioneS").Checked)
+            Campo(Of CheckBox)(c, "chkEsposizioneS").Checked = False
+            Assert.Equal({"N"}, s.Estensione)
+        End Using
+    End Sub
+End Class
