@@ -89,7 +89,7 @@ Partial Public Class ctrConfrontaIntervento
                 it.Name = r.GUIDStruttura
                 ' N3 gives three decimals in the current culture, so 1.4 becomes "1,400" in
                 ' Italian. A tab follows the unit.
-                it.SubItems.Add($"{r.U.ToString(”N3”)} W/mK" & vbTab)
+                it.SubItems.Add($"{r.U.ToString(”N3”)} W/m²K" & vbTab)
 
                 ListViewSerramentiSchermature.Items.Add(it)
 
