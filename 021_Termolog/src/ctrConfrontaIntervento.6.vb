@@ -14,7 +14,7 @@ Partial Public Class ctrConfrontaIntervento
     Private Sub Mostra_ScenarioEsistente()
         ' A statement that throws is skipped and the next one runs, so the panel fills as far as
         ' it can. For example, when Find at the generator branch returns nothing, Servizio is left
-        ' as it was.
+        ' cleared.
         On Error Resume Next
 
         ' Layout is suspended so that the many Visible and Location changes are laid out once, at
@@ -223,6 +223,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.Tipo = pSostituzione.Tipo
                 ' The central being replaced is looked up by GUID to pass its service to the costs
                 ' control.
+                CtrConfronta_Costi1.Servizio = Nothing
                 CtrConfronta_Costi1.Servizio = pEdificio.CentraliTermiche.Find(pSostituzione.GUIDCentraleDaSostuire).Servizio()
                 CtrConfronta_Costi1.CostoIntervento = pSostituzione.CostoIntervento.Clone()
                 CtrConfronta_Costi1.Dettagliato = pSostituzione.computoDettagliato
@@ -321,6 +322,7 @@ Partial Public Class ctrConfrontaIntervento
                 CtrConfronta_Costi1.Sostituzione = Sostituzione
                 CtrConfronta_Costi1.Tipo = pSostituzione.Tipo
                 CtrConfronta_Costi1.CostoIntervento = pSostituzione.CostoIntervento.Clone()
+                CtrConfronta_Costi1.Dettagliato = pSostituzione.computoDettagliato
                 CtrConfronta_Costi1.TipoREN = TipoREN
                 CtrConfronta_Costi1.New_Load()
 
