@@ -836,10 +836,11 @@ Public Class ctrConfronta_Costi
         End If
         writer.Close()
 
-        ' This file is opened for append without being deleted, so lines from earlier calls
-        ' remain. Each call adds the structure GUID of the before and after elements, 1-based over
+        ' This file is also deleted before it is opened for append, so it holds only this call's
+        ' lines. Each call adds the structure GUID of the before and after elements, 1-based over
         ' gb_Strutture.
         percorso = Path.Combine(ClGlobal.folderTemp, "QTOGUID_" & Sostituzione.GUID & ".txt")
+        If File.Exists(percorso) Then File.Delete(percorso)
         writer = My.Computer.FileSystem.OpenTextFileWriter(percorso, True)
         For ii = 1 To prog.IstanzaProprieta.gb_numStrutture
             If prog.IstanzaProprieta.gb_Strutture(ii).id = Sostituzione.IdPrima Then writer.WriteLine(prog.IstanzaProprieta.gb_Strutture(ii).GUIDStruttura)
