@@ -55,6 +55,7 @@ Public Class ctrConfronta_ElencoInterventiBonusFiscali
         RaiseEvent InModifica(Me, New EventArgs())
     End Sub
     Private Sub btnModifica_Click(sender As Object, e As EventArgs) Handles btnModifica.Click
+        If listaInterventi.SelectedItems.Count = 0 Then Exit Sub
         Modifica()
         Aggiorna()
         RaiseEvent InModifica(Me, New EventArgs())
