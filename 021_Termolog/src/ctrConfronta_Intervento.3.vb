@@ -81,9 +81,9 @@ Partial Public Class ctrConfronta_Intervento
             str.Nome = cmbPrima.Nodes(index).Text & " (U=" & str.U.ToString("0.00") & ")"
             str.Visibile = True
 
+            str.Percorso = Programma.Get_PercorsoStruttureConfronta
             str.writeOnDB(Archivi.ClGlobal.File_DB, False, False, False, Nothing)
 
-            str.Percorso = Programma.Get_PercorsoStruttureConfronta
             nomeNuovaStruttura = str.Nome
 
             ListaDescPrima.Add(cmbPrima.Nodes(index).Text)
