@@ -450,6 +450,9 @@ Partial Public Class ctrConfronta_Intervento
 
     Public Sub New_Load()
         On Error Resume Next
+        ' No simulation runs while the measure is shown: it would rebuild Estensione from the boxes
+        ' before Mostra restores them. The one below runs on the restored boxes.
+        PanelCosto.Tag = "A"
 
         ' Only a preview that does not exist yet gets a task to build it.
         If ctrPreviewSDF Is Nothing Then
@@ -510,6 +513,7 @@ Partial Public Class ctrConfronta_Intervento
 
         Mostra()
 
+        PanelCosto.Tag = ""
         SimulaIntervento()
 
         hadispTabellari = Archivi.Edificio.clCollezioneDispersioni_11300.NumDispTot(Archivi.ClGlobal.folderTemp, False, True) <> 0

@@ -383,13 +383,14 @@ Partial Public Class ctrConfronta_Intervento
         On Error Resume Next
 
         Dim lista As New List(Of String)
+        Me.Sostituzione.Estensione.Clear()
 
         ' The mode is read from Sostituzione.EstensioneIntervento, not from cmbEstensione. The two
         ' can differ until the caller aligns them.
         If Me.Sostituzione.EstensioneIntervento = E_AZIONE_INTERVENTO.Esposizione Then
 
-            ' Entries are only added here, never removed. An exposure already stored in Estensione
-            ' stays in the result even if its box is now unticked. The Contains test prevents
+            ' Estensione is rebuilt from the ticked boxes, so an exposure whose box is now
+            ' unticked is left out of the result. The Contains test prevents
             ' duplicates.
             If chkEsposizioneN.Checked And (Not Me.Sostituzione.Estensione.Contains("N")) Then
                 Me.Sostituzione.Estensione.Add("N")
@@ -525,6 +526,7 @@ Partial Public Class ctrConfronta_Intervento
         ' The match is then exact and case sensitive, unlike the case-insensitive restore inside
         ' Mostra_StruttureNeiCombo.
         Dim nomeElemento As String = cmbPrima.Nodes(cmbPrima.SelectedIndex).Text
+        Dim idSelDopo As Integer = Me.IDDopo
 
         ' 4. Aggiorna i combo per quello che è appena stato aggiunto
         Call Mostra_StruttureNeiCombo()
@@ -540,7 +542,7 @@ Partial Public Class ctrConfronta_Intervento
         For i As Integer = 0 To cmbDopo.Nodes.Count - 1
             ' This works only because ListaStruttureCombo and cmbDopo.Nodes are built in step. The
             ' Dopo item is found by ID, while the Prima item is found by text.
-            If ListaStruttureCombo(i).ID = idx Then
+            If ListaStruttureCombo(i).ID = idSelDopo Then
                 cmbDopo.SelectedIndex = i
                 Exit For
             End If

@@ -35,4 +35,18 @@ Public Class Issue88GTests
             Assert.Equal({"N"}, s.Estensione)
         End Using
     End Sub
+
+    ''' <summary>Tax-bonus measure panel: the same, on the panel that edits the stored measure itself.</summary>
+    <Fact> Sub Bonus_esposizione_tolta_esce_dall_estensione()
+        Dim s = CappottoNordSud()
+        Using c As New Termolog.ctrConfronta_Intervento
+            c.Sostituzione = s
+            c.GruppiPresenti = New List(Of String)
+            c.New_Load()
+            Assert.True(Campo(Of CheckBox)(c, "chkEsposizioneN").Checked)
+            Assert.True(Campo(Of CheckBox)(c, "chkEsposizioneS").Checked)
+            Campo(Of CheckBox)(c, "chkEsposizioneS").Checked = False
+            Assert.Equal({"N"}, s.Estensione)
+        End Using
+    End Sub
 End Class
