@@ -169,7 +169,7 @@ Partial Public Class ctrConfronta_Scenario
         If Scenario.ScenarioScelto192_IncludiAPE90 Then
             For Each sce As Scenario In Scenari
                 If sce.GUID <> Scenario.GUID And
-                    sce.TipoDiIntervento = getCombo() And
+                    sce.TipoDiIntervento = Scenario.TipoDiIntervento And
                     sce.ScenarioScelto192_IncludiAPE90 Then
                     sce.ScenarioScelto192_IncludiAPE90 = False
                 End If
