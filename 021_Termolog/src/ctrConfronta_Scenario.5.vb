@@ -65,6 +65,7 @@ Partial Public Class ctrConfronta_Scenario
                 PellicoleSolariToolStripMenuItem.Enabled = True
                 SchermatureMobiliToolStripMenuItem.Enabled = True
                 ChiusureOscurantiToolStripMenuItem.Enabled = True
+                btnNuovo.ShowDropDownArrow = True
             Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN3
                 btnNuovo.DropDownItems.Add(SostituzioneDiGeneratoreHToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RegolatoreDiZonaToolStripMenuItem)
@@ -77,6 +78,7 @@ Partial Public Class ctrConfronta_Scenario
                 SostituzionePompeCircolazioneHToolStripMenuItem.Enabled = True
                 SostituzioneUTAHToolStripMenuItem.Enabled = True
                 ContabilizzazioneToolStripMenuItem.Enabled = True
+                btnNuovo.ShowDropDownArrow = True
             Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN4
                 btnNuovo.DropDownItems.Add(SostituzioneDiGeneratoreCToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(SostituzionePompeCircolazioneCToolStripMenuItem)
@@ -84,6 +86,7 @@ Partial Public Class ctrConfronta_Scenario
                 SostituzioneDiGeneratoreCToolStripMenuItem.Enabled = True
                 SostituzionePompeCircolazioneCToolStripMenuItem.Enabled = True
                 SostituzioneUTACToolStripMenuItem.Enabled = True
+                btnNuovo.ShowDropDownArrow = True
             Case Archivi.Certificazione.Scenario.E_TIPO_REN.REN5
                 btnNuovo.DropDownItems.Add(InstallazioneDiImpiantoDiVentilazioneMeccanicaControllataToolStripMenuItem)
                 btnNuovo.DropDownItems.Add(RelampingDelSistemaDiIlluminazioneToolStripMenuItem)
@@ -192,6 +195,7 @@ Partial Public Class ctrConfronta_Scenario
         If sc IsNot Nothing Then
             Scenario.Sostituzioni.Add(sc)
             Mostra()
+            pModificato = True
         End If
 
     End Sub
@@ -203,12 +207,14 @@ Partial Public Class ctrConfronta_Scenario
 
         If sc IsNot Nothing Then
 
-            ' The object taken from the menu Tag gets a new GUID and becomes the edited scenario,
-            ' so its GUID no longer matches the one it was listed under.
-            sc.GUID = System.Guid.NewGuid.ToString
-            Scenario = sc
+            ' Every intervention of the scenario taken from the menu Tag is appended to the
+            ' edited scenario, which keeps its own GUID and data.
+            For Each sost As Archivi.Certificazione.Sostituzione In sc.Sostituzioni
+                Scenario.Sostituzioni.Add(sost)
+            Next
 
             Mostra()
+            pModificato = True
 
         End If
 
