@@ -436,7 +436,7 @@ Public Class ctrConfronta_Selezione
         If Not TypeOf sender Is DevComponents.DotNetBar.ButtonX Then Exit Sub
 
         ' LastTag is overwritten before the delimiter check, so a click on a button with a tag
-        ' that has no "|" still replaces the pair that later sub-item clicks will report.
+        ' that has no "|" still replaces the stored pair.
         Me.LastTag = sender.tag
         If Not Me.LastTag.Contains("|") Then Exit Sub
 
@@ -453,11 +453,19 @@ Public Class ctrConfronta_Selezione
     Private Sub btnSottoSostituzione_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         On Error Resume Next
         If Not TypeOf sender Is DevComponents.DotNetBar.ButtonItem Then Exit Sub
-        If Not Me.LastTag.Contains("|") Then Exit Sub
-        ' The scenario and measure come from LastTag, i.e. the parent button. Text and tag are the
+        Dim tagPadre As String = Me.TagPadre(CType(sender, DevComponents.DotNetBar.ButtonItem))
+        If Not tagPadre.Contains("|") Then Exit Sub
+        ' The scenario and measure come from the parent button's tag. Text and tag are the
         ' sub-item's own values, as given to the Add* method that created it.
-        RaiseEvent SottoScenarioSelezionato(Me.LastTag.Split("|")(0), Me.LastTag.Split("|")(1), sender.text, sender.tag)
+        RaiseEvent SottoScenarioSelezionato(tagPadre.Split("|")(0), tagPadre.Split("|")(1), sender.text, sender.tag)
     End Sub
+
+    Private Function TagPadre(ByVal item As DevComponents.DotNetBar.ButtonItem) As String
+        For Each btn As DevComponents.DotNetBar.ButtonX In New DevComponents.DotNetBar.ButtonX() {Me.btnSostGenH, Me.btnSostGenC, Me.btnSostPompeH, Me.btnSostPompeC, Me.btnSostUtaH, Me.btnSostUtaC, Me.btnOrario}
+            If btn.SubItems.Contains(item) Then Return CStr(btn.Tag)
+        Next
+        Return ""
+    End Function
 
 
     Private PenREN1 As SolidBrush
@@ -470,9 +478,8 @@ Public Class ctrConfronta_Selezione
     Private PenREN10 As SolidBrush
 
     ''' <summary>
-    ''' Set by every top-level button click and read again when one of its sub-items is clicked. A
-    ''' sub-item does not carry the scenario and measure itself; it inherits them from the last
-    ''' top-level button clicked.
+    ''' Set by every top-level button click. A sub-item does not carry the scenario and measure
+    ''' itself; it inherits them from the top-level button that holds it.
     ''' </summary>
     Private LastTag As String
 

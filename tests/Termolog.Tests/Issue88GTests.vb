@@ -49,4 +49,18 @@ Public Class Issue88GTests
             Assert.Equal({"N"}, s.Estensione)
         End Using
     End Sub
+
+    ''' <summary>Measure chooser: a generator picked from its button's popup after a click on the pumps' button reports the generators' measure.</summary>
+    <Fact> Sub Scelta_voce_del_menu_riporta_il_bottone_che_la_contiene()
+        ClGlobal.prog = New clProgetto
+        Using c As New Termolog.ctrConfronta_Selezione
+            Dim scelto As Object() = Nothing
+            AddHandler c.SottoScenarioSelezionato, Sub(ren, sost, testo, tag) scelto = {ren, sost, testo, tag}
+            Dim R = Scenario.E_TIPO_REN.REN3
+            c.AddGeneratoreH("Caldaia a condensazione", "CT1")
+            c(R, Sostituzione.E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE).PerformClick()
+            c(R, Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE).SubItems(0).RaiseClick()
+            Assert.Equal(New Object() {R, Sostituzione.E_TIPO_SOSTITUZIONES.E_GENERATORE, "Caldaia a condensazione", "CT1"}, scelto)
+        End Using
+    End Sub
 End Class
