@@ -250,6 +250,7 @@ Partial Public Class clDiagnosiPerStampa
       'se il file esiste già allora lo cancello
       If File.Exists(FileTemplateDiagnosi_Scenario) Then File.Delete(FileTemplateDiagnosi_Scenario)
       SalvaFile(wdd1, FileTemplateDiagnosi_Scenario)
+      wdd1.Dispose()
 
 
       'FUNZIONE PER STAMPARI CAPPOTTO 
@@ -306,6 +307,7 @@ Partial Public Class clDiagnosiPerStampa
       'se il file esiste già allora lo cancello
       If File.Exists(FileTemplateDiagnosi_Interventi2) Then File.Delete(FileTemplateDiagnosi_Interventi2)
       SalvaFile(wdd2, FileTemplateDiagnosi_Interventi2)
+      wdd2.Dispose()
 
       '##################################################################
       'FUNZIONE PER STAMPARI CAPPOTTO 2
@@ -369,7 +371,7 @@ Partial Public Class clDiagnosiPerStampa
 
          If flgIntervento_SolareTh Then
             If System.IO.File.Exists(System.IO.Path.Combine(pFoldertemp, "SolareTermico_" & lastIdTermico & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))) Then
-               FileTemplateDiagnosi_Ritorno = System.IO.Path.Combine(pFoldertemp, "SolareTermico_Copia_" & lastIdFoto & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))
+               FileTemplateDiagnosi_Ritorno = System.IO.Path.Combine(pFoldertemp, "SolareTermico_Copia_" & lastIdTermico & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))
                System.IO.File.Copy(System.IO.Path.Combine(pFoldertemp, "SolareTermico_" & lastIdTermico & IIf(Programma.StampaConEstensioneDOCX(), ".docx", ".doc")), FileTemplateDiagnosi_Ritorno, True)
 
                If System.IO.File.Exists(FileTemplateDiagnosi_Ritorno) Then

@@ -283,6 +283,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
             If File.Exists(nomeFileDiagnosi) Then File.Delete(nomeFileDiagnosi)
             Strumenti.GestoreSyncfusion.SalvaFile(InterventoSbTemp, nomeFileDiagnosi)
+            InterventoSbTemp.Dispose()
             ' Both diagnosis files are filled with the same flags and chapter "1". The last
             ' argument is True only when the caller asked for chapter "1".
             stampaScenari(nomeFileDiagnosi, scenario, listapagineScelto, pGUID_SCENARIO_2013, pGUID_Legge90, "1", (numCapitolo = "1"))
@@ -326,6 +327,7 @@ Partial Public Class clStampaInterventoSuperbonus
 
             If File.Exists(nomeFileDiagnosi2) Then File.Delete(nomeFileDiagnosi2)
             Strumenti.GestoreSyncfusion.SalvaFile(InterventoSbTemp2, nomeFileDiagnosi2)
+            InterventoSbTemp2.Dispose()
             stampaScenari(nomeFileDiagnosi2, scenario, listapagineScelto, pGUID_SCENARIO_2013, pGUID_Legge90, "1", (numCapitolo = "1"))
             If File.Exists(nomeFileDiagnosi2) Then ListFilesToPrint.Add(nomeFileDiagnosi2, False)
 
@@ -449,7 +451,7 @@ Partial Public Class clStampaInterventoSuperbonus
             '7 solare termico
             If esisteSolareTermico AndAlso File.Exists(Path.Combine(pFoldertemp, "SolareTermico_" & GUIDTermico & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))) Then
 
-                nomeFile = Path.Combine(pFoldertemp, "SolareTermico_Copia_" & GUIDFoto & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))
+                nomeFile = Path.Combine(pFoldertemp, "SolareTermico_Copia_" & GUIDTermico & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc"))
                 File.Copy(Path.Combine(pFoldertemp, "SolareTermico_" & GUIDTermico & IIf(Strumenti.Programma.StampaConEstensioneDOCX(), ".docx", ".doc")), nomeFile, True)
 
                 If File.Exists(nomeFile) Then ListFilesToPrint.Add(nomeFile, True)
