@@ -1267,6 +1267,7 @@ durNonInserisceTesPrimario:
         End If
 
 
+        On Error GoTo 0
         salva(nomeFile)
 
     End Sub
