@@ -221,6 +221,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                                 If String.IsNullOrEmpty(disp.GUIDStrutturaAssociata) Then dati("Coefficiente H")(5) += disp.OutINV.H_Risc(0)
 
                             Case "Stru. vs terreno"
+                                If ndx >= 0 Then datiTortaCorretti1("Str. vs terreno")(ndx) += disp.OutINV.H_Risc(0)
                                 dati("Coefficiente H")(6) += disp.OutINV.H_Risc(0)
                                 ' Ground-facing structures use the same limit category as floors.
                                 limiteStruttura.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
