@@ -277,7 +277,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                 For i = 0 To 11
                     ' Every lighting value is divided by 3.6 before charting, so a stored 36 plots
                     ' as 10.
-                    lstQMensili("Esterna")(i) = zr.outILL.Qill_est_m(i) / 3.6
+                    lstQMensili("Esterna")(i) += zr.outILL.Qill_est_m(i) / 3.6
                     For Each loc As clLocale_11300 In zr.collLocali
                         lstQMensili("Interna")(i) += loc.outILL.Qill_int_m(i) / 3.6
                         lstQMensili("Parassita")(i) += loc.outILL.Qill_int_p(i) / 3.6
@@ -411,7 +411,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                 ' visible below it.
                 Dim rct As Rectangle = GridRisultati.RangeInfoToRectangle(GridRangeInfo.Cell(lngRowIndex - 1, 0))
                 If rct.Top = 0 Then
-                    PanelTabelle.AutoScrollPosition = New Point(0, ChartJS.Height + rng.Top)
+                    PanelTabelle.AutoScrollPosition = New Point(0, ChartJS.Height + GridRisultati.RowHeights.GetTotal(0, lngRowIndex - 2))
                 Else
                     PanelTabelle.AutoScrollPosition = New Point(0, ChartJS.Height + rct.Top)
                 End If
