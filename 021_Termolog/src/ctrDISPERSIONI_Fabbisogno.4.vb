@@ -147,7 +147,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
         ' Htr spans columns 13–14, so its text is written only in column 13.
         Me.GridRisultati.CoveredRanges.Add(GridRangeInfo.Cells(nRiga, 13, nRiga, 14))
         '2011-07-29 gestione Htr non valutabile
-        If Not HaNONdefinibile Then
+        If Not HaNONdefinibile AndAlso Not HdNONdefinibile Then
             Me.GridRisultati(nRiga, 13).Text = Format(Htr_tot, "#,##0.000")
             Me.GridRisultati(nRiga, 13).CellValueType = Type.GetType("System.Double")
         Else
