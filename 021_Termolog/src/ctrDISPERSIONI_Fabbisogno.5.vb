@@ -214,7 +214,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                 End If
 
                 Testo = ClGlobal.edificio.GetUnitàImmobiliare(ZR.GUID_UI).Nome & " - " & ZR.Descrizione & " - " & Locale.Descrizione
-                Titolo = Testo & My.Resources._Giorno & (calcolo_carichiEstivi.nGiorno_MAX + 1) & My.Resources._Ora & (calcolo_carichiEstivi.nOra_MAX + 1)
+                Titolo = Testo & My.Resources._Giorno & (calcolo_carichiEstivi.nGiorno_MAX + 1) & My.Resources._Ora & (calcolo_carichiEstivi.nOra_MAX + 1) & ":00"
                 Grid_TitoloTabella(Titolo, False)
                 Dim nLocale_GoTo As New System.Windows.Forms.ListViewItem("  " & Testo)
                 nLocale_GoTo.Tag = GridRisultati.RowCount - 1
