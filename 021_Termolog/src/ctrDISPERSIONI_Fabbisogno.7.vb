@@ -483,9 +483,9 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
         Call RigaLegenda(GridRisultati, "Sup", "Superficie interna in m²", False)
         Call RigaLegenda(GridRisultati, "Ag", "Area netta del vetro in m²", False)
         Call RigaLegenda(GridRisultati, "***t", "Coefficiente di tramissione del vetro", False)
-        Call RigaLegenda(GridRisultati, "ψ", "Coefficiente ombreggiamento", True)
-        Call RigaLegenda(GridRisultati, "ε", "Coefficiente ombreggiamento", True)
-        Call RigaLegenda(GridRisultati, "FLDm %", "Fattore di luce diurna percentuale", False)
+        Call RigaLegenda(GridRisultati, "ψ", "Coefficiente ombreggiamento", False)
+        Call RigaLegenda(GridRisultati, "ε", "Coefficiente ombreggiamento", False)
+        Call RigaLegenda(GridRisultati, "FLDm %", "Fattore di luce diurna percentuale", True)
 
     End Sub
 
