@@ -233,7 +233,7 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
         Grid_TitoloParagrafo(My.Resources.Riepilogo_fabbisogno_di_energi, False)
 
         item1 = New ListViewItem(My.Resources._Energia_elettrica_per_illumin1)
-        item1.Tag = 0
+        item1.Tag = nRiga - 1
         cmbGRIGLIA_GoTo.Items.Add(item1)
 
         For Each UI As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In ClGlobal.edificio.UnitàImmobiliari
