@@ -35,6 +35,7 @@ Partial Public Class ctrDispersioni
                 ' Rows with no zone id are skipped before CellValue is read as a number.
                 If Not (GridDispersioni(rIndex, fld_boolSonda).Text = String.Empty) Then
                     idZona = GridDispersioni(rIndex, fld_boolSonda).CellValue
+                    u_i = False
                     ' gb_Zone is read from 1 to gb_numZone.
                     For idZonaRiscaldata As Short = 1 To progettoCorrente.IstanzaProprieta.gb_numZone
                         With progettoCorrente.IstanzaProprieta.gb_Zone(idZonaRiscaldata)
@@ -587,9 +588,9 @@ Partial Public Class ctrDispersioni
         Dim nuovoInizio As Integer = primariga
         Dim i2 As Integer
         For i = 1 To difnRighe
-            ' The source row is always difnRighe rows above the row being written. With 3 rows
-            ' inserted at row 40, rows 37 to 39 are read.
-            Dim nuovaFine As Integer = nuovoInizio - difnRighe
+            ' The source row is the matching row of the block found at indexInizio. With a block
+            ' at rows 12 to 14, rows 12 to 14 are read.
+            Dim nuovaFine As Integer = indexInizio + i - 1
             For i2 = 1 To GridDispersioni.ColCount
                 GridDispersioni(nuovoInizio, i2).CellValue = GridDispersioni(nuovaFine, i2).CellValue
             Next
