@@ -13,7 +13,9 @@ Partial Public Class ctrDispersioni
         For a = 1 To RowCount
             ' Rows with an empty column 17 are skipped before the type and id comparison.
             If GridDispersioni(a, fld_NElementi).Text = "" Then GoTo NExta
-            If GridDispersioni(a, 16).CellValue = strutturaModificata.Tipo And GridDispersioni(a, fld_NElementi).CellValue = strutturaModificata.id Then
+            Dim corrisponde As Boolean = False
+            corrisponde = (GridDispersioni(a, 16).CellValue = strutturaModificata.Tipo And GridDispersioni(a, fld_NElementi).CellValue = strutturaModificata.id)
+            If corrisponde Then
 
                 GridDispersioni(a, fld_idStruttura).CellValue = strutturaModificata.U
                 If strutturaModificata.Tipo = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA Then
