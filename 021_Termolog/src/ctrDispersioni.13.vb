@@ -237,8 +237,8 @@ Partial Public Class ctrDispersioni
         StrutturaEliminata = False
         s = proget.RecuperaStruttura(tipoStruttura, elemento, StrutturaEliminata)
         ' bPiola marks a target row that is a perimeter opaque wall or a precalculated wall.
-        ' Horizontal opaque elements, ceilings, windows and door-windows are then rejected as
-        ' deductions.
+        ' Horizontal opaque elements and ceilings are then rejected as deductions, while windows
+        ' and door-windows are accepted.
         If s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA And s.TipoOpaca = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_OPACA.E_PARETE Then
             bPiola = True
         ElseIf s.Tipo = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA And s.TipoPrecalcolata = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE Then
@@ -268,7 +268,7 @@ Partial Public Class ctrDispersioni
             End If
 
             If bOpacaPerimetrale Then Return False
-            If bTrasparente Then Return False
+            If bTrasparente Then Return True
         End If
         Return True
     End Function
