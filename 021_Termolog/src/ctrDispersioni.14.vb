@@ -235,9 +235,9 @@ Partial Public Class ctrDispersioni
                 struttura = Nothing
 
                 TabellaDispersioni_AggiornaIcone(GridDispersioni, riga_dove_inserirennuova)
+                riga_dove_inserirennuova += 1
             End If
 
-            riga_dove_inserirennuova += 1
 
 
         End While
