@@ -28,8 +28,8 @@ Partial Public Class ctrDispersioni
     Private Function TabellaDispersioni_SpostaQuestaRigaNelPrimoPostoLiberoDiZonaELocale(ByVal riga As Integer, ByVal idzona As Integer, ByVal idlocale As Integer) As Integer
         On Error Resume Next
 
-        ' The called function returns 1 when this zone and locale have no -1500 row, so the block
-        ' then goes to row 1.
+        ' The called function returns 1 when this zone and locale have no -1500 row. A found row is
+        ' always 2 or more, so 1 means there is no place to move the block.
         Dim NprimaRigaDisp_Zona_Locale As Integer = TabellaDispersioni_PrimaRigaDisponibileZonaLocale(idzona, idlocale)
         ' The returned position is one row before the target. For example, target 12 returns 11.
         ' It is returned even when nothing is moved.
@@ -37,7 +37,7 @@ Partial Public Class ctrDispersioni
         ' Block length is the last row returned by TabellaDispersioni_RigaFinale minus the start,
         ' plus one. For example, start 8 and final row 10 give 3 rows.
         Dim NRigheDaTrasportare As Integer = TabellaDispersioni_RigaFinale(riga) - riga + 1
-        If NprimaRigaDisp_Zona_Locale > 0 Then
+        If NprimaRigaDisp_Zona_Locale > 1 Then
             For n As Integer = riga To riga + NRigheDaTrasportare - 1
                 'Riscrivo nella tabella per far sì che nella colonna successiva, "GridDispersioni_CellValueChanging", esegua tutto il lavoro riguardante il trasporto, l'aggiornamento della collezione delle dispersioni ecc...
                 GridDispersioni.Item(n, 31).CellValue = idzona 'idzona
