@@ -230,7 +230,7 @@ Partial Public Class ctrDispersioni
         frm.Colore = ig1.StrutturaCorrente.Grafica.Linea.Color
         frm.Spessore = ig1.StrutturaCorrente.Grafica.Linea.Width
 
-        frm.txtArea.Text = ig1.StrutturaCorrente.Grafica.GetPoligono(0, 0, New System.Drawing.RectangleF(), False, False).GetArea().ToString("0.00")
+        frm.txtArea.Text = Math.Abs(ig1.StrutturaCorrente.Grafica.GetPoligono(0, 0, New System.Drawing.RectangleF(), False, False).GetArea()).ToString("0.00")
         frm.txthNetta.Text = ig1.StrutturaCorrente.H.ToString("0.00")
         frm.txtHsopra.Text = ig1.StrutturaCorrente.deltaHSopra.ToString("0.00")
         frm.txtHsotto.Text = ig1.StrutturaCorrente.deltaHSotto.ToString("0.00")
