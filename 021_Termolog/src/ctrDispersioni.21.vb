@@ -41,7 +41,7 @@ Partial Public Class ctrDispersioni
                                                                               str.Spessore, Ig1.Livelli_LivelloCorrente)
             ' When no points come back, the outline and roof parameters stay as they were, but the
             ' new thickness and name are kept.
-            If punti3d.Count > 0 Then
+            If punti3d IsNot Nothing AndAlso punti3d.Count > 0 Then
                 ' Punti and Punti3D are rebuilt together so the same index refers to the same
                 ' vertex in both lists.
                 str.Grafica.Punti = New List(Of PointF)
@@ -131,6 +131,7 @@ Partial Public Class ctrDispersioni
         g.Clear(Color.White)
         g.Clear(Color.White)
         item.DisegnaPerStampa(g, New Rectangle(0, 0, picture.Width, picture.Height), 0.6, , False)
+        g.Dispose()
 
         item = Nothing
 
