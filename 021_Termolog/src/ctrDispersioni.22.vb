@@ -193,7 +193,7 @@ Partial Public Class ctrDispersioni
         ' bridge, ground and precalculated nodes.
         icona = IIf(offset = 0, fld_schermo, 34)  'Serramenti.fld_opaco_verde
         If Not reader.IsClosed Then
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
                 ' Rows with visibile False get no node.
                 If reader("visibile") = False Then Continue Do
 
@@ -254,7 +254,7 @@ Partial Public Class ctrDispersioni
         End If
 
         reader = comm.ExecuteReader
-        Do Until reader.Read = False
+        Do While LeggiRiga(reader)
             If reader("visibile") = False Then Continue Do
             nodoFiglio = New TreeNode
             nodoFiglio.Text = reader("DescrizioneS") & " [U = " & Format(reader("TTot"), "0.000") & "]"
@@ -283,7 +283,7 @@ Partial Public Class ctrDispersioni
                 comm.CommandText = "SELECT * FROM PontiTermici ORDER BY Preferita,Descrizione,DoveDisperdo"
             End If
             reader = comm.ExecuteReader
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
                 If reader("visibile") = False Then Continue Do
 
                 nodoFiglio = New TreeNode
@@ -327,7 +327,7 @@ Partial Public Class ctrDispersioni
                 comm.CommandText = "SELECT * FROM Pavimenti WHERE  Descrizione LIKE '%" & testoSql & "%' ORDER BY Preferita,Descrizione,DoveDisperdo"
             End If
             reader = comm.ExecuteReader
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
                 If reader("visibile") = False Then Continue Do
 
                 nodoFiglio = New TreeNode
@@ -371,7 +371,7 @@ Partial Public Class ctrDispersioni
             comm.CommandText = "SELECT * FROM Precalcolate WHERE Descrizione LIKE '%" & testoSql & "%' ORDER BY Preferita,Descrizione,DoveDisperdo"
         End If
         reader = comm.ExecuteReader
-        Do Until reader.Read = False
+        Do While LeggiRiga(reader)
             If reader("visibile") = False Then Continue Do
 
             nodoFiglio = New TreeNode
@@ -437,7 +437,7 @@ Partial Public Class ctrDispersioni
             nodoFiglio1.NodeFont = fontRoot
             nodoFiglio1.Expand()
             Albero.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoFiglio1)
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
 
                 nodoFiglio0 = New TreeNode
                 nodoFiglio0.Name = "O1" & reader("id")
@@ -463,7 +463,7 @@ Partial Public Class ctrDispersioni
             nodoFiglio1.NodeFont = fontRoot
             nodoFiglio1.Expand()
             Albero.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoFiglio1)
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
 
                 nodoFiglio0 = New TreeNode
                 nodoFiglio0.Name = "O2" & reader("id")
@@ -486,7 +486,7 @@ Partial Public Class ctrDispersioni
             nodoFiglio1.NodeFont = fontRoot
             nodoFiglio1.Expand()
             Albero.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoFiglio1)
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
 
                 nodoFiglio0 = New TreeNode
                 nodoFiglio0.Name = "O3" & reader("id")
@@ -509,7 +509,7 @@ Partial Public Class ctrDispersioni
             nodoFiglio1.NodeFont = fontRoot
             nodoFiglio1.Expand()
             Albero.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoFiglio1)
-            Do Until reader.Read = False
+            Do While LeggiRiga(reader)
 
                 nodoFiglio0 = New TreeNode
                 nodoFiglio0.Name = "O4" & reader("id")
@@ -608,6 +608,17 @@ Partial Public Class ctrDispersioni
         ' Matches BeginUpdate, and redraw resumes only here.
         Albero.EndUpdate()
     End Sub
+
+    ''' <summary>
+    ''' Reads the next row, returning False when the reader is missing, closed or fails.
+    ''' </summary>
+    Private Function LeggiRiga(ByVal reader As SqlCeDataReader) As Boolean
+        Try
+            Return reader IsNot Nothing AndAlso reader.Read
+        Catch
+            Return False
+        End Try
+    End Function
 
     ''' <summary>
     ''' Text comes from kiave and Name from testo.
