@@ -151,7 +151,7 @@ Partial Class ctrDispersioni
         Dim iconaBase As Integer = IIf(voce = 0, fld_schermo, 34)
 
         If SQLReader.IsClosed = False Then
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
                 If SQLReader("visibile") = False Then Continue Do
 
                 Dim nodoStruttura As New TreeNode
@@ -222,7 +222,7 @@ Partial Class ctrDispersioni
 
         SQLReader = SQLCmD.ExecuteReader
 
-        Do While SQLReader.Read
+        Do While LeggiRiga(SQLReader)
 
             If SQLReader("visibile") = False Then Continue Do
 
@@ -258,7 +258,7 @@ Partial Class ctrDispersioni
 
             SQLReader = SQLCmD.ExecuteReader
 
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
 
                 If SQLReader("visibile") = False Then Continue Do
 
@@ -309,7 +309,9 @@ Partial Class ctrDispersioni
 
             SQLReader = SQLCmD.ExecuteReader
 
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
+                If SQLReader("visibile") = False Then Continue Do
+
                 Dim nodoStruttura As New TreeNode
 
                 Select Case VERSO_DaStringaAEnum(SQLReader("DoveDisperdo"))
@@ -352,7 +354,7 @@ Partial Class ctrDispersioni
 
         SQLReader = SQLCmD.ExecuteReader
 
-        Do While SQLReader.Read
+        Do While LeggiRiga(SQLReader)
 
             If SQLReader("visibile") = False Then Continue Do
 
@@ -417,7 +419,7 @@ Partial Class ctrDispersioni
             nodoGruppoAggetto.NodeFont = fontTreeNodoTipiStrutture
             nodoGruppoAggetto.Expand()
             nodi.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoGruppoAggetto)
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
                 Dim nodoAggetto As New TreeNode
                 nodoAggetto.Name = "O1" & SQLReader("id")
                 nodoAggetto.Text = SQLReader("descrizione")
@@ -439,7 +441,7 @@ Partial Class ctrDispersioni
             nodoGruppoAggetto.NodeFont = fontTreeNodoTipiStrutture
             nodoGruppoAggetto.Expand()
             nodi.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoGruppoAggetto)
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
                 Dim nodoAggetto As New TreeNode
                 nodoAggetto.Name = "O2" & SQLReader("id")
                 nodoAggetto.Text = SQLReader("descrizione")
@@ -459,7 +461,7 @@ Partial Class ctrDispersioni
             nodoGruppoAggetto.NodeFont = fontTreeNodoTipiStrutture
             nodoGruppoAggetto.Expand()
             nodi.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoGruppoAggetto)
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
                 Dim nodoAggetto As New TreeNode
                 nodoAggetto.Name = "O3" & SQLReader("id")
                 nodoAggetto.Text = SQLReader("descrizione")
@@ -480,7 +482,7 @@ Partial Class ctrDispersioni
             nodoGruppoAggetto.NodeFont = fontTreeNodoTipiStrutture
             nodoGruppoAggetto.Expand()
             nodi.Nodes(chiaveAGGETTI_OSTRUZIONI).Nodes.Add(nodoGruppoAggetto)
-            Do While SQLReader.Read
+            Do While LeggiRiga(SQLReader)
                 Dim nodoAggetto As New TreeNode
                 nodoAggetto.Name = "O4" & SQLReader("id")
                 nodoAggetto.Text = SQLReader("descrizione")
