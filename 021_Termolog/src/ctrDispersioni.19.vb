@@ -343,7 +343,7 @@ Partial Public Class ctrDispersioni
         Dim cos As Double = 1
         ' The tilt is in degrees and is converted to radians for Math.Cos.
         If ig1.StrutturaCorrente.Grafica.AngoloRotazione <> 0 Then cos = Math.Cos(Math.PI * ig1.StrutturaCorrente.Grafica.AngoloRotazione / 180)
-        If cos = 0 Then cos = 1
+        If cos = 0 OrElse Math.Abs(ig1.StrutturaCorrente.Grafica.AngoloRotazione) Mod 180 = 90 Then cos = 1
         ' The available area is the drawn area divided by the cosine of the tilt. Example: 10 m²
         ' drawn at 60° gives 10 / 0.5 = 20 m². Abs keeps the area positive whatever the point
         ' order, and a cosine of exactly 0 falls back to 1.
@@ -394,7 +394,7 @@ Partial Public Class ctrDispersioni
 
         Dim cos As Double = 1
         If ig1.StrutturaCorrente.Grafica.AngoloRotazione <> 0 Then cos = Math.Cos(Math.PI * ig1.StrutturaCorrente.Grafica.AngoloRotazione / 180)
-        If cos = 0 Then cos = 1
+        If cos = 0 OrElse Math.Abs(ig1.StrutturaCorrente.Grafica.AngoloRotazione) Mod 180 = 90 Then cos = 1
         frm.AreaDisponibile = Math.Abs(ig1.StrutturaCorrente.Grafica.GetPoligono(0, 0, New System.Drawing.RectangleF(), False, False).GetArea) / cos
         If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ig1.StrutturaCorrente.Grafica.AngoloRotazione = frm.Inclinazione

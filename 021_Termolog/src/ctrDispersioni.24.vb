@@ -30,7 +30,7 @@ Partial Public Class ctrDispersioni
             senAzimuth = System.Math.Cos(System.Math.PI * Ig1.StrutturaCorrente.Grafica.AngoloRotazione / 180)
         End If
         ' Keeps the division below from being by zero.
-        If senAzimuth = 0 Then senAzimuth = 1
+        If senAzimuth = 0 OrElse Math.Abs(Ig1.StrutturaCorrente.Grafica.AngoloRotazione) Mod 180 = 90 Then senAzimuth = 1
         ' Abs makes the area positive whatever sign GetArea returns.
         frmPannello.AreaDisponibile = Math.Abs(Ig1.StrutturaCorrente.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea) / senAzimuth
         frmPannello.GUID_SolareFotovoltaico = pannello.GUID
@@ -44,6 +44,7 @@ Partial Public Class ctrDispersioni
             Ig1.StrutturaCorrente.Grafica.AngoloRotazione = frmPannello.Inclinazione
         Else
             ' On cancel the drawn structure is removed and the tool goes back to selection mode.
+            ClGlobal.edificio.SolariFotovoltaici.Remove(pannello)
             Ig1.IG_Kill_Struttura(GUID)
             Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
         End If
@@ -69,7 +70,7 @@ Partial Public Class ctrDispersioni
             If Not Ig1.StrutturaCorrente.Grafica.AngoloRotazione = 0 Then
                 senAzimuth = System.Math.Cos(System.Math.PI * Ig1.StrutturaCorrente.Grafica.AngoloRotazione / 180)
             End If
-            If senAzimuth = 0 Then senAzimuth = 1
+            If senAzimuth = 0 OrElse Math.Abs(Ig1.StrutturaCorrente.Grafica.AngoloRotazione) Mod 180 = 90 Then senAzimuth = 1
             frmPannello.AreaDisponibile = Math.Abs(Ig1.StrutturaCorrente.Grafica.GetPoligono(0, 0, Nothing, False, False).GetArea) / senAzimuth
             frmPannello.Inclinazione = Ig1.StrutturaCorrente.Grafica.AngoloRotazione
             frmPannello.Azimut = Ig1.StrutturaCorrente.Gamma
@@ -80,6 +81,7 @@ Partial Public Class ctrDispersioni
                 Ig1.StrutturaCorrente.GUID_Termico = pannelloTermico.GUID
                 Ig1.StrutturaCorrente.Grafica.AngoloRotazione = frmPannello.Inclinazione
             Else
+                ClGlobal.edificio.SolariTermici.Remove(pannelloTermico)
                 Ig1.IG_Kill_Struttura(GUID)
                 Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_SELEZIONA)
             End If
