@@ -428,14 +428,21 @@ Partial Public Class ctrDispersioni
         End If
 
         trvStruR.EndUpdate()
+        If pAggiornaInSospeso Then
+            pAggiornaInSospeso = False
+            StruttureDD_Aggiorna()
+        End If
     End Sub
 
+    Private pAggiornaInSospeso As Boolean
+
     Public Sub StruttureDD_Aggiorna()
-        ' pCercaTesto is written even when the worker is busy and no rebuild starts. The
-        ' completion handler then reads the newer text while it shows the older tree.
-        pCercaTesto = txtCercaGenerale.Text
+        ' While the worker is busy the request is remembered and run again when it completes.
         If Not Me.BackgroundWorker1.IsBusy Then
+            pCercaTesto = txtCercaGenerale.Text
             Me.BackgroundWorker1.RunWorkerAsync()
+        Else
+            pAggiornaInSospeso = True
         End If
     End Sub
 #End Region
@@ -490,9 +497,9 @@ Partial Public Class ctrDispersioni
         ' from Da to A. A negative value means a clockwise turn. From N (0,1) to E (1,0): det =
         ' 0*0 - 1*1 = -1, so angolo = -pi/2.
         Dim det As Single = vx_da * vy_a - vx_a * vy_da
-        Dim angolo As Single = Math.Asin(det)
-        ' Asin gives 0 for equal directions and for opposite ones. The dot product tells them
-        ' apart: N to S gives det 0 and dot -1, so the turn is a half turn of -pi.
+        Dim angolo As Single = Math.Atan2(det, vx_da * vx_a + vy_da * vy_a)
+        ' Atan2 gives 0 only for equal directions; opposite ones give a half turn. The dot
+        ' product check below keeps a zero result with a negative dot as a half turn of -pi.
         If angolo = 0 Then
             If vx_da * vx_a + vy_da * vy_a < 0 Then
                 angolo = -Math.PI
