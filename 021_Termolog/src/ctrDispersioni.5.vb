@@ -21,6 +21,8 @@ Imports TERMOLOG.Strumenti.GDIUtility
 Partial Public Class ctrDispersioni
     Inherits System.Windows.Forms.UserControl
 
+    Private grafAnteprimaSTRU As Graphics
+
     Private Sub TabellaDispersioni_AbilitaDisabilitaPulsantiInAlto_e_SelezionaDispersioneIntera(ByVal r As Integer)
         'con ogni currentCell riseleziona la struttura intera. Fa casino se vuole selezionare solo una riga
         On Error Resume Next
@@ -231,6 +233,8 @@ Partial Public Class ctrDispersioni
         End If
 
         If dispid = 2 Or dispid = 3 Or dispid = 5 Then
+            levacont = r - rigaTab.gruppo.rigaStart - 1
+            levacontin = rigaTab.gruppo.rigaEnd - r
             If rigaTab.tipo = E_TIPO_RIGA.E_STRUTTURA_IN_DETRAZIONE_PRIMA Then
                 If levacont = 0 And levacontin = 0 Then
                     rigaTab.tipo = E_TIPO_RIGA.E_STRUTTURA_IN_DETRAZIONE_PRIMA
@@ -260,12 +264,17 @@ Partial Public Class ctrDispersioni
         If contestoSTRU IsNot Nothing Then
             contestoSTRU.Dispose()
         End If
+        If grafAnteprimaSTRU IsNot Nothing Then
+            grafAnteprimaSTRU.Dispose()
+            grafAnteprimaSTRU = Nothing
+        End If
 
         contextSTRU = BufferedGraphicsManager.Current
         ' The maximum buffer is one pixel larger than the picture box on each side, so the
         ' allocation below fits within it.
         contextSTRU.MaximumBuffer = New Size(pctAnteprima.Width + 1, pctAnteprima.Height + 1)
-        contestoSTRU = contextSTRU.Allocate(pctAnteprima.CreateGraphics(), New Rectangle(0, 0, pctAnteprima.Width, pctAnteprima.Height))
+        grafAnteprimaSTRU = pctAnteprima.CreateGraphics()
+        contestoSTRU = contextSTRU.Allocate(grafAnteprimaSTRU, New Rectangle(0, 0, pctAnteprima.Width, pctAnteprima.Height))
 
 
         contestoSTRU.Graphics().Clear(Color.White)
@@ -274,11 +283,13 @@ Partial Public Class ctrDispersioni
         Dim rec = pctAnteprima.ClientRectangle
         ' Shrinking by one pixel keeps the right and bottom border lines inside the visible area.
         rec.Inflate(-1, -1)
-        contestoSTRU.Graphics.DrawRectangle(New Pen(Color.Silver), rec)
+        Using penBordo As New Pen(Color.Silver)
+            contestoSTRU.Graphics.DrawRectangle(penBordo, rec)
+        End Using
 
         Dim p As New StringFormat
         p.Alignment = StringAlignment.Center
-        contestoSTRU.Graphics.DrawString(trvStruR_SelectedNode_Text, Font.Clone, Brushes.Black, rec.Width / 2, 2, p)
+        contestoSTRU.Graphics.DrawString(trvStruR_SelectedNode_Text, Me.Font, Brushes.Black, rec.Width / 2, 2, p)
 
         Dim Str_ID As String
         ' The first two characters of the node name give the structure kind and the rest give the
