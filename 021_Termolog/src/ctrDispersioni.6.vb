@@ -105,17 +105,18 @@ Partial Public Class ctrDispersioni
                     Next
                     igNuovo.GUIDApporti = guidApporti
                     igNuovo.IDDispersione = 0
-                    igNuovo.Codice = GridDispersioni(i - 1, 1).Text
+                    igNuovo.Codice = GridDispersioni(baseindex, 1).Text
                     igNuovo.WriteOnDB(conn, zonaNon)
                     GridDispersioni(baseindex, fld_Base).Text = guidApporti
                 End If
+                If conn IsNot Nothing Then conn.Dispose()
                 TabellaDispersioni_AggiornaIcone(GridDispersioni, baseindex)
                 i += 1
 
             Next k
             ' Areas and deductions are recomputed once, after every row of the group has been
             ' copied.
-            TabellaDispersioni_SistemaAreeEDetrazioni(GridDispersioni, i)
+            TabellaDispersioni_SistemaAreeEDetrazioni(GridDispersioni, i - 2 * r)
         Else
 
             GridDispersioni.BeginUpdate()
@@ -159,6 +160,7 @@ Partial Public Class ctrDispersioni
                 igNuovo.WriteOnDB(conn, zonaNon)
                 GridDispersioni(baseindex - 1, fld_Base).Text = guidApporti
             End If
+            If conn IsNot Nothing Then conn.Dispose()
 
             TabellaDispersioni_AggiornaIcone(GridDispersioni, baseindex - 1)
             TabellaDispersioni_SistemaAreeEDetrazioni(GridDispersioni, baseindex - 1)
@@ -207,6 +209,8 @@ Partial Public Class ctrDispersioni
                             Case "S" : GridDispersioni(i, 5).Text = "N"
                             Case "NW" : GridDispersioni(i, 5).Text = "SW"
                             Case "NE" : GridDispersioni(i, 5).Text = "SE"
+                            Case "SW" : GridDispersioni(i, 5).Text = "NW"
+                            Case "SE" : GridDispersioni(i, 5).Text = "NE"
                         End Select
 
                     ElseIf ff.RadioDaOvestAEst.Checked Then
@@ -216,6 +220,8 @@ Partial Public Class ctrDispersioni
                             Case "E" : GridDispersioni(i, 5).Text = "W"
                             Case "NW" : GridDispersioni(i, 5).Text = "NE"
                             Case "SW" : GridDispersioni(i, 5).Text = "SE"
+                            Case "NE" : GridDispersioni(i, 5).Text = "NW"
+                            Case "SE" : GridDispersioni(i, 5).Text = "SW"
                         End Select
                     ElseIf ff.RadioDaNOASE.Checked Then
                         ' "N","NO","NE","O","E","SO","SE","S"
@@ -234,6 +240,7 @@ Partial Public Class ctrDispersioni
                             Case "SW" : GridDispersioni(i, 5).Text = "NE"
                             Case "NE" : GridDispersioni(i, 5).Text = "SW"
                             Case "W" : GridDispersioni(i, 5).Text = "N"
+                            Case "N" : GridDispersioni(i, 5).Text = "W"
                             Case "E" : GridDispersioni(i, 5).Text = "S"
                             Case "S" : GridDispersioni(i, 5).Text = "E"
                         End Select
