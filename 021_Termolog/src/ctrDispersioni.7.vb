@@ -239,7 +239,7 @@ Partial Public Class ctrDispersioni
                 j = j + 1
             Next
             'Remove le righe vecchie
-            GridDispersioni.Rows.RemoveRange(j - 1, (j - 1) + rowsToMove)
+            GridDispersioni.Rows.RemoveRange(j - (rowsToMove + 1), j - 1)
             TabellaDispersioni_SistemaAreeEDetrazioni(GridDispersioni, curr_row)
             GridDispersioni.EndUpdate()
         Else
