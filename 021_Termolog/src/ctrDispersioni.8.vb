@@ -103,8 +103,8 @@ Partial Public Class ctrDispersioni
                 GridDispersioni.Rows.RemoveRange(RigaSkip, RigaSkip)
             ElseIf nomezonaNON <> "" And GridDispersioni.Item(RigaSkip, 4).Text.ToUpper = nomezonaNON.ToUpper Then
 
-                GridDispersioni.CurrentCell.Activate(i, 1)
-                TabellaDispersioni_AbilitaDisabilitaPulsantiInAlto_e_SelezionaDispersioneIntera(i)
+                GridDispersioni.CurrentCell.Activate(RigaSkip, 1)
+                TabellaDispersioni_AbilitaDisabilitaPulsantiInAlto_e_SelezionaDispersioneIntera(RigaSkip)
                 EliminaDispersione(True)
             Else
                 RigaSkip = RigaSkip + 1
