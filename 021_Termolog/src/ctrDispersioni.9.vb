@@ -31,11 +31,14 @@ Partial Public Class ctrDispersioni
         NRow = GridDispersioni.RowCount
         Dim dbConnection As SqlServerCe.SqlCeConnection = Nothing
         Archivi.clHelperDBSqlCE.ApriConnessione(dbConnection, Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp), True)
+        Err.Clear()
+        Dim trans As SqlServerCe.SqlCeTransaction = dbConnection.BeginTransaction()
         #Disable Warning IDE0017 ' Semplificare l'inizializzazione dell'oggetto
         ' Only rows with crono up to 10000 are cleared. Rows above that stay in the table and are
         ' loaded by the adapters below together with nothing else.
         Dim f_dccancella As New SqlServerCe.SqlCeCommand("DELETE FROM Dispersioni Where crono <= 10000", dbConnection)
         #Enable Warning IDE0017 ' Semplificare l'inizializzazione dell'oggetto
+        f_dccancella.Transaction = trans
         f_dccancella.ExecuteNonQuery()
         f_dccancella.Dispose()
         f_dccancella = Nothing
@@ -43,6 +46,7 @@ Partial Public Class ctrDispersioni
         #Disable Warning IDE0017 ' Semplificare l'inizializzazione dell'oggetto
         Dim f_dnzcancella As New SqlServerCe.SqlCeCommand("DELETE FROM DispersioniNon Where crono <= 10000", dbConnection)
         #Enable Warning IDE0017 ' Semplificare l'inizializzazione dell'oggetto
+        f_dnzcancella.Transaction = trans
         f_dnzcancella.ExecuteNonQuery()
         f_dnzcancella.Dispose()
         f_dnzcancella = Nothing
@@ -57,6 +61,7 @@ Partial Public Class ctrDispersioni
         ' InsertCommand is built.
         Dim Elencopareti As New SqlServerCe.SqlCeDataAdapter(StringaSQL_ElencoPareti, dbConnection)
         Dim dsElencoPareti As New DataSet
+        Elencopareti.SelectCommand.Transaction = trans
         Elencopareti.Fill(dsElencoPareti)
         Dim dtElencoPareti As DataTable = dsElencoPareti.Tables(0)
 
@@ -64,7 +69,9 @@ Partial Public Class ctrDispersioni
 
         Dim ElencoparetiNon As New SqlServerCe.SqlCeDataAdapter(StringaSQL_ElencoPareti_Non, dbConnection)
         Dim dsElencoPareti_Non As New DataSet
+        ElencoparetiNon.SelectCommand.Transaction = trans
         ElencoparetiNon.Fill(dsElencoPareti_Non)
+        Dim erroreDB As Boolean = (Err.Number <> 0)
         Dim dtElencoPareti_non As DataTable = dsElencoPareti_Non.Tables(0)
         Dim RowEP_Non As DataRow
 
@@ -163,9 +170,11 @@ Partial Public Class ctrDispersioni
         Me.GridDispersioni.EndUpdate()
         Me.GridDispersioni.Visible = True
 
+        Err.Clear()
         Dim CmdB As New SqlServerCe.SqlCeCommandBuilder(Elencopareti)
         Elencopareti.InsertCommand = CmdB.GetInsertCommand()
         Elencopareti.InsertCommand.Connection = dbConnection
+        Elencopareti.InsertCommand.Transaction = trans
         Elencopareti.Update(dtElencoPareti)
         Elencopareti.Dispose()
         dsElencoPareti.Dispose()
@@ -173,13 +182,17 @@ Partial Public Class ctrDispersioni
         Dim CmdB_non As New SqlServerCe.SqlCeCommandBuilder(ElencoparetiNon)
         ElencoparetiNon.InsertCommand = CmdB_non.GetInsertCommand()
         ElencoparetiNon.InsertCommand.Connection = dbConnection
+        ElencoparetiNon.InsertCommand.Transaction = trans
         ElencoparetiNon.Update(dtElencoPareti_non)
+        erroreDB = erroreDB Or Err.Number <> 0
+        If erroreDB Then trans.Rollback() Else trans.Commit()
+        erroreDB = erroreDB Or Err.Number <> 0
         ElencoparetiNon.Dispose()
         dsElencoPareti_Non.Dispose()
         dtElencoPareti_non.Dispose()
         dbConnection.Close()
 
-        Me.HoModificatoQualcosa = False
+        If Not erroreDB Then Me.HoModificatoQualcosa = False
         Me.Cursor = Cursors.Arrow
         If (sonoNelF) Then
             frm.lblStatus.Text = My.Resources.Salvataggio_dispersioni_2_2
@@ -362,9 +375,9 @@ Partial Public Class ctrDispersioni
         numRecord = ""
         For I = Righe To 1 Step -1
             If dove.Item(I, 1).Text <> "" And dove.Item(I, 16).Text <> "-1500" And dove.Item(I, 16).Text <> "-1501" And dove.Item(I, 16).Text <> "-1600" Then
-                numRecord = dove.Item(I, 1).Text.Substring(0, 2)
+                numRecord = dove.Item(I, 1).Text.Substring(0, prefisso.Length)
                 If numRecord = prefisso Then
-                    CodiceRecord = dove.Item(I, 1).Text.Substring(2, 4)
+                    CodiceRecord = dove.Item(I, 1).Text.Substring(prefisso.Length, 4)
                     Codice = Math.Max(Codice, CodiceRecord)
                     ' With a sorted table, the last row with this prefix holds the highest code,
                     ' so the scan from the bottom can stop at the first match.
