@@ -212,8 +212,12 @@ Partial Public Class ctrDISPERSIONI_Fabbisogno
                     Else
                         ' With no cooled zones the grid is shown with the zero rows left by
                         ' InitGrid, and no chart is drawn.
+                        Cursor = Cursors.Default
+                        GridRisultati.EndUpdate()
                         GridRisultati.Refresh()
                         GridRisultati.Visible = True
+                        If Not stepProgress Is Nothing Then stepProgress.Visible = False
+                        StoCaricando = False
                         Exit Sub
                     End If
 
