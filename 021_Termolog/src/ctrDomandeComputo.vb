@@ -76,7 +76,7 @@ Public Class ctrDomandeComputo
                 Dim sRead As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(fileTXT)
 
                 While sRead.Peek() <> -1
-                    Dim line() As String = sRead.ReadLine.Split("|")
+                    Dim line() As String = sRead.ReadLine.Split(New Char() {"|"c}, 4)
                     ' The line format is code|checked|selectedIndex|value, keyed by lower-case
                     ' code. A duplicate code or a line with fewer than four fields throws here,
                     ' and only the defaults read before it are kept.
@@ -117,7 +117,7 @@ Public Class ctrDomandeComputo
                 Dim ctrlDomanda As New ctrDomandaComputo
 
                 If DizDefault.ContainsKey(item.codice.ToLower) Then
-                    Dim line() As String = DizDefault(item.codice.ToLower).Split("|")
+                    Dim line() As String = DizDefault(item.codice.ToLower).Split(New Char() {"|"c}, 3)
                     ' registra writes checked with Boolean.ToString ("True"/"False"), which CBool
                     ' reads back.
                     item.checked = CBool(line(0))
@@ -212,7 +212,7 @@ Public Class ctrDomandeComputo
 
                 End If
 
-                ' The value is written as typed. mostra reads back only the fourth "|" field.
+                ' The value is written as typed. mostra reads back everything after the third "|".
                 sWrite.WriteLine(domanda.codice & "|" & domanda.checked.ToString & "|" & domanda.selectedIndex & "|" & domanda.value)
 
             Next
@@ -243,7 +243,7 @@ Public Class ctrDomandeComputo
             For Each cnd As String In cndz
 
                 Select Case True
-                    Case cnd.Contains("<")
+                    Case cnd.Contains("<") AndAlso Not cnd.Contains("<=")
                         'domanda treshold numerico
                         Dim elementi() As String = cnd.Split("<")
 
@@ -294,7 +294,7 @@ Public Class ctrDomandeComputo
 
                     Case cnd.Contains("<=")
                         'domanda treshold numerico
-                        Dim elementi() As String = cnd.Split("<")
+                        Dim elementi() As String = cnd.Split(New String() {"<="}, StringSplitOptions.None)
 
                         Dim trovato As Boolean = False
                         For Each sez In questionarioComputo.sezioni
@@ -327,7 +327,7 @@ Public Class ctrDomandeComputo
 
                         If Not trovato Then isVisibile = False
 
-                    Case cnd.Contains(">")
+                    Case cnd.Contains(">") AndAlso Not cnd.Contains(">=")
                         'domanda treshold numerico
                         Dim elementi() As String = cnd.Split(">")
 
@@ -364,7 +364,7 @@ Public Class ctrDomandeComputo
 
                     Case cnd.Contains(">=")
                         'domanda treshold numerico
-                        Dim elementi() As String = cnd.Split(">")
+                        Dim elementi() As String = cnd.Split(New String() {">="}, StringSplitOptions.None)
 
                         Dim trovato As Boolean = False
                         For Each sez In questionarioComputo.sezioni
