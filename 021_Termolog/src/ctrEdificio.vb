@@ -109,8 +109,9 @@ Public Class ctrEdificio
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim SSuV As New frmSsuV
-        SSuV.ShowDialog()
+        Using SSuV As New frmSsuV
+            SSuV.ShowDialog()
+        End Using
     End Sub
 
     Public Sub New_Load()
@@ -299,7 +300,7 @@ Public Class ctrEdificio
                             End If
                         Next
                     Else
-                        If ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni.AltriSub.Contains(sa.Dati_Aggiuntivi.Subalterno) Then
+                        If String.IsNullOrWhiteSpace(sa.Dati_Aggiuntivi.Subalterno) OrElse ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni.AltriSub.Contains(sa.Dati_Aggiuntivi.Subalterno) Then
                             Continue For
                         Else
                             ClGlobal.prog.Dati_Aggiuntivi_Edificio.Subalterni.AltriSub.Add(sa.Dati_Aggiuntivi.Subalterno)
