@@ -87,7 +87,7 @@ Public Class ctrElencoZone
 		Next
 
 		For i = 0 To ListView1.SelectedItems.Count - 1
-			ListView1.SelectedItems(0).Checked = True
+			ListView1.SelectedItems(i).Checked = True
 		Next
 	End Sub
 
@@ -111,7 +111,7 @@ Public Class ctrElencoZone
 			ListView1.Items(i).Checked = True
 		Next
 		For i = 0 To ListView1.SelectedItems.Count - 1
-			ListView1.SelectedItems(0).Checked = False
+			ListView1.SelectedItems(i).Checked = False
 		Next
 	End Sub
 
