@@ -146,7 +146,7 @@ Public Class ctrEnergyGap
             listaCombustibili.Add(clCombustibile.E_CATEGORIA.ENERGIA_ELETTRICA)
             listaCombustibiliKem.Add(0.46)
             listaCombustibiliPCI.Add(1)
-            listaCombustibiliUM.Add("kWh")
+            listaCombustibiliUM.Add("kWh/kWh")
         End If
 
         pDataTableEnergia = CreaTabellaEnergia()
