@@ -225,7 +225,7 @@ Partial Public Class ctrFinestreAssociazioni
         ' name.
         If loDiFinestra.HoRegistrato_Cancellato_Qualcosa Then
             For j As Integer = 0 To cmbCassonetto.Items.Count - 1
-                If cmbCassonetto.Items(j) = loDiFinestra.txtNome.Text Then
+                If CType(cmbCassonetto.Items(j), Strumenti.clElementoCombo).Text.StartsWith(loDiFinestra.txtNome.Text & " [U = ") Then
                     cmbCassonetto.SelectedIndex = j
                     Exit For
                 End If
@@ -279,7 +279,7 @@ Partial Public Class ctrFinestreAssociazioni
         End If
         If loDiFinestra.HoRegistrato_Cancellato_Qualcosa Then
             For j As Integer = 0 To cmbCassonetto.Items.Count - 1
-                If cmbCassonetto.Items(j) = loDiFinestra.txtNome.Text Then
+                If CType(cmbCassonetto.Items(j), Strumenti.clElementoCombo).Text.StartsWith(loDiFinestra.txtNome.Text & " [U = ") Then
                     cmbCassonetto.SelectedIndex = j
                     Exit For
                 End If
@@ -334,7 +334,7 @@ esci:
         ' loDiFinestra stays Nothing.
         If loDiFinestra IsNot Nothing AndAlso loDiFinestra.HoRegistrato_Cancellato_Qualcosa Then
             For j As Integer = 0 To cmbSottoFinestra.Items.Count - 1
-                If cmbSottoFinestra.Items(j) = loDiFinestra.txtNome.Text Then
+                If CType(cmbSottoFinestra.Items(j), Strumenti.clElementoCombo).Text.StartsWith(loDiFinestra.txtNome.Text & " [U = ") Then
                     cmbSottoFinestra.SelectedIndex = j
                     Exit For
                 End If
@@ -354,7 +354,7 @@ esci:
         If loDiFinestra.IDStruttura <= 0 Then
             GoTo esci
         End If
-        loDiFinestra.IDStruttura = opaca.Id
+        opaca.Id = loDiFinestra.IDStruttura
         loDiFinestra.ShowDialog()
         clDati.AggiornaStrutture(folderTemp, prog, Nothing)
         Dim selez As String = Me.cmbSottoFinestra.Text
@@ -364,7 +364,7 @@ esci:
         End If
         If loDiFinestra.HoRegistrato_Cancellato_Qualcosa Then
             For j As Integer = 0 To cmbSottoFinestra.Items.Count - 1
-                If cmbSottoFinestra.Items(j) = loDiFinestra.txtNome.Text Then
+                If CType(cmbSottoFinestra.Items(j), Strumenti.clElementoCombo).Text.StartsWith(loDiFinestra.txtNome.Text & " [U = ") Then
                     cmbSottoFinestra.SelectedIndex = j
                     Exit For
                 End If
@@ -580,6 +580,7 @@ esci:
 
     Public Sub DisegnaAssociazioni(canvas As Graphics, oxtt As Single, oytt As Single, penna As Pen, scalax As Single, rettan As RectangleF)
         On Error Resume Next
+        Dim fnt As New Font("Tahoma", 7, FontStyle.Regular)
         Dim x As Single = oxtt + rettan.Width * scalax / 2
         Dim y As Single = oytt
         Dim w, h As Single
@@ -602,7 +603,7 @@ esci:
 
             canvas.FillRectangle(Brushes.WhiteSmoke, r)
             canvas.DrawRectangle(penna, r)
-            canvas.DrawString(cmbCassonetto.Text, New Font("Tahoma", 7, FontStyle.Regular), Brushes.Black, r, sf)
+            canvas.DrawString(cmbCassonetto.Text, fnt, Brushes.Black, r, sf)
 
         End If
 
@@ -615,9 +616,10 @@ esci:
 
             canvas.FillRectangle(Brushes.WhiteSmoke, r)
             canvas.DrawRectangle(penna, r)
-            canvas.DrawString(cmbSottoFinestra.Text, New Font("Tahoma", 7, FontStyle.Regular), Brushes.Black, r, sf)
+            canvas.DrawString(cmbSottoFinestra.Text, fnt, Brushes.Black, r, sf)
         End If
         sf.Dispose()
+        fnt.Dispose()
     End Sub
 
     Public Shared Sub DisegnaAssociazioni(canvas As Graphics, oxtt As Single, oytt As Single, penna As Pen, scalax As Single, rettan As RectangleF, finestra As Archivi.Elementi.Finestra)
@@ -627,6 +629,7 @@ esci:
             Exit Sub
         End If
 
+        Dim fnt As New Font("Tahoma", 7, FontStyle.Regular)
         Dim x As Single = oxtt + rettan.Width * scalax / 2
         Dim y As Single = oytt
         Dim w, h As Single
@@ -653,7 +656,7 @@ esci:
 
                 canvas.FillRectangle(Brushes.WhiteSmoke, r)
                 canvas.DrawRectangle(penna, r)
-                canvas.DrawString(assoc.Descrizione, New Font("Tahoma", 7, FontStyle.Regular), Brushes.Black, r, sf)
+                canvas.DrawString(assoc.Descrizione, fnt, Brushes.Black, r, sf)
             End If
         Next
         ' Sotto 
@@ -669,7 +672,7 @@ esci:
 
                 canvas.FillRectangle(Brushes.WhiteSmoke, r)
                 canvas.DrawRectangle(penna, r)
-                canvas.DrawString(assoc.Descrizione, New Font("Tahoma", 7, FontStyle.Regular), Brushes.Black, r, sf)
+                canvas.DrawString(assoc.Descrizione, fnt, Brushes.Black, r, sf)
                 ' Elements below are stacked downwards from the bottom edge of the window.
                 y += h
             End If
@@ -677,6 +680,7 @@ esci:
 
 
         sf.Dispose()
+        fnt.Dispose()
     End Sub
 
     Public Sub getDeltaH(ByRef deltahass As Single, ByRef deltaHSotto As Single)
@@ -745,7 +749,7 @@ esci:
             ' conversion error is swallowed.
             If largh = 0 And Not btnLAuto.Checked Then
                 MsgBox(My.Resources.Resources.Le_dimensioni_di_un_componente, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
-                Me.GridElementiSopra.CurrentCell.SetCurrentCellNoActivate(i, 4)
+                Me.GridElementiSopra.CurrentCell.SetCurrentCellNoActivate(i, 3)
                 Exit Function
             End If
         Next
