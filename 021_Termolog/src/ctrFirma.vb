@@ -1272,10 +1272,10 @@ Public Class ctrFirma
                 ' For DHW, DurataUnitaImmW holds calendar days per month.
                 Durata = QwND(i) / (86.4 * DurataUnitaImmW(i))
                 do2013ConsumoSymb2.Points.Add(CDbl(Temp), Durata)
-                do2013ConsumoSymb2.Style.Symbol.Shape = CType(10, Syncfusion.Windows.Forms.Chart.ChartSymbolShape)
                 do2013ConsumoSymb2.Style.Interior = bh
 
                 do2013ConsumoSymb2.Style.Symbol = New Syncfusion.Windows.Forms.Chart.ChartSymbolInfo
+                do2013ConsumoSymb2.Style.Symbol.Shape = CType(10, Syncfusion.Windows.Forms.Chart.ChartSymbolShape)
                 do2013ConsumoSymb2.Style.Symbol.Color = bh.ForeColor
                 do2013ConsumoSymb2.Style.Symbol.Border.Color = bh.ForeColor
                 do2013ConsumoSymb2.Style.Symbol.Border.Width = 2
@@ -1577,11 +1577,11 @@ Public Class ctrFirma
     End Function
     ''' <summary>
     ''' Recalculates, writes the grid back into the consumption collection, then redraws, so every
-    ''' redraw also stores the readings.
+    ''' redraw also stores the readings, except from the grid emptied in calculation mode.
     ''' </summary>
     Private Sub Grafico()
         Calcola()
-        Registra()
+        If Not chiamatoDaCalcolo OrElse gridLetture.RowCount > 0 Then Registra()
         Grafici(ChartControl1)
     End Sub
     ''' <summary>
@@ -1742,7 +1742,7 @@ Public Class ctrFirma
                             TextControl1.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             GestoreTxtControl.ScriviCella_TabelleVariabili(TextControl1, T, riga, 8, ris.Ore.ToString("N1"))
                             TextControl1.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
-                            Dim eee As Double
+                            Dim eee As Double = 0
                             If ris.Durata > 0 Then
                                 ' Mean power as in column 10, energy / (days × hours); it stays 0
                                 ' when Durata is not positive.
@@ -1789,7 +1789,11 @@ Public Class ctrFirma
             ptHx = ChartControl1.ChartArea.GetPointByValue(New Syncfusion.Windows.Forms.Chart.ChartPoint(pLabelHX_X, pLabelHX_Y))
             ' A zero crossing closer than 100 px to the left edge gets no label, and the routine
             ' stops here, skipping the FIRMA DI PROGETTO RAFF labels below.
-            If ptHx.X < 100 Then Exit Sub
+            If ptHx.X < 100 Then
+                cc.Dispose()
+                p.Dispose()
+                Exit Sub
+            End If
             ptHx.X -= 24
             ptHx.Y += 3
             e.Graphics.FillRectangle(cc, ptHx.X, ptHx.Y, 48, 16)
