@@ -273,9 +273,9 @@ Public Class ctrFirma
         gridLetture.ColStyles(8).BackColor = Color.WhiteSmoke
 
         gridLetture(0, 5).Text = My.Resources.Consumo0
-        ' Both headers use the consumption label followed by their own unit; the column 6 header
-        ' set in initForm is replaced here.
-        gridLetture(0, 6).Text = My.Resources.Consumo0
+        ' Both headers are followed by their own unit; the column 6 header set in initForm is
+        ' replaced here.
+        gridLetture(0, 6).Text = "Energia"
         If chiamatoDaDiagnosi Then
             If Not pDiagnosi Is Nothing AndAlso Not pDiagnosi.Consumi Is Nothing Then
                 gridLetture(0, 5).Text &= vbCrLf & "[" & pDiagnosi.Consumi.UMConsumo & "]"
@@ -565,6 +565,7 @@ Public Class ctrFirma
                         gridLetture(i + 1, 6).CellValue = pDiagnosi.Consumi.Item(i).EnergiaConsumata
                         gridLetture(i + 1, 7).CellValue = pDiagnosi.Consumi.Item(i).TempMedia
                         gridLetture(i + 1, 8).CellValue = pDiagnosi.Consumi.Item(i).Ore
+                        gridLetture(i + 1, 11).CellValue = pDiagnosi.Consumi.Item(i).Note
                     Next
                     gridLetture.EndUpdate()
                     MettiRighe()
@@ -590,6 +591,7 @@ Public Class ctrFirma
                         gridLetture(i + 1, 6).CellValue = ClGlobal.edificio.Consumi.Item(i).EnergiaConsumata
                         gridLetture(i + 1, 7).CellValue = ClGlobal.edificio.Consumi.Item(i).TempMedia
                         gridLetture(i + 1, 8).CellValue = ClGlobal.edificio.Consumi.Item(i).Ore
+                        gridLetture(i + 1, 11).CellValue = ClGlobal.edificio.Consumi.Item(i).Note
                     Next
                     gridLetture.EndUpdate()
                     MettiRighe()

@@ -255,7 +255,7 @@ Public Class ctrFirmaCombustibile
         '--------------------------------------------------------------
         gridLetture(0, 5).Text = My.Resources.Consumo0.ToUpper()
         ' Headers 5 and 6 are rebuilt on every call because their units follow the selected fuel.
-        gridLetture(0, 6).Text = My.Resources.Consumo0.ToUpper()
+        gridLetture(0, 6).Text = "ENERGIA"
         If ChiamatoDaDiagnosi Then
             If Not pDiagnosi Is Nothing AndAlso Not pDiagnosi.Consumi Is Nothing Then
                 gridLetture(0, 5).Text = gridLetture(0, 5).Text & " [" & pDiagnosi.Consumi.UMConsumo & "]"
@@ -695,14 +695,15 @@ Public Class ctrFirmaCombustibile
                 gridLetture.BeginUpdate()
                 gridLetture.RowCount = pDiagnosi.Consumi.Count
                 For i = 0 To pDiagnosi.Consumi.Count - 1
-                    gridLetture(i + 1, 1).CellValue = pDiagnosi.Consumi(i).Dal
-                    gridLetture(i + 1, 2).CellValue = pDiagnosi.Consumi(i).Al
-                    gridLetture(i + 1, 3).CellValue = pDiagnosi.Consumi(i).Durata
-                    gridLetture(i + 1, 4).CellValue = pDiagnosi.Consumi(i).GradiGiorno
-                    gridLetture(i + 1, 5).CellValue = pDiagnosi.Consumi(i).Consumo
-                    gridLetture(i + 1, 6).CellValue = pDiagnosi.Consumi(i).EnergiaConsumata
-                    gridLetture(i + 1, 7).CellValue = pDiagnosi.Consumi(i).TempMedia
-                    gridLetture(i + 1, 8).CellValue = pDiagnosi.Consumi(i).Ore
+                    gridLetture(i + 1, 1).CellValue = pDiagnosi.Consumi.Item(i).Dal
+                    gridLetture(i + 1, 2).CellValue = pDiagnosi.Consumi.Item(i).Al
+                    gridLetture(i + 1, 3).CellValue = pDiagnosi.Consumi.Item(i).Durata
+                    gridLetture(i + 1, 4).CellValue = pDiagnosi.Consumi.Item(i).GradiGiorno
+                    gridLetture(i + 1, 5).CellValue = pDiagnosi.Consumi.Item(i).Consumo
+                    gridLetture(i + 1, 6).CellValue = pDiagnosi.Consumi.Item(i).EnergiaConsumata
+                    gridLetture(i + 1, 7).CellValue = pDiagnosi.Consumi.Item(i).TempMedia
+                    gridLetture(i + 1, 8).CellValue = pDiagnosi.Consumi.Item(i).Ore
+                    gridLetture(i + 1, 11).CellValue = pDiagnosi.Consumi.Item(i).Note
                 Next
                 gridLetture.EndUpdate()
                 MettiRighe()
@@ -719,14 +720,15 @@ Public Class ctrFirmaCombustibile
                 gridLetture.BeginUpdate()
                 gridLetture.RowCount = ClGlobal.edificio.Consumi.Count
                 For i = 0 To ClGlobal.edificio.Consumi.Count - 1
-                    gridLetture(i + 1, 1).CellValue = ClGlobal.edificio.Consumi(i).Dal
-                    gridLetture(i + 1, 2).CellValue = ClGlobal.edificio.Consumi(i).Al
-                    gridLetture(i + 1, 3).CellValue = ClGlobal.edificio.Consumi(i).Durata
-                    gridLetture(i + 1, 4).CellValue = ClGlobal.edificio.Consumi(i).GradiGiorno
-                    gridLetture(i + 1, 5).CellValue = ClGlobal.edificio.Consumi(i).Consumo
-                    gridLetture(i + 1, 6).CellValue = ClGlobal.edificio.Consumi(i).EnergiaConsumata
-                    gridLetture(i + 1, 7).CellValue = ClGlobal.edificio.Consumi(i).TempMedia
-                    gridLetture(i + 1, 8).CellValue = ClGlobal.edificio.Consumi(i).Ore
+                    gridLetture(i + 1, 1).CellValue = ClGlobal.edificio.Consumi.Item(i).Dal
+                    gridLetture(i + 1, 2).CellValue = ClGlobal.edificio.Consumi.Item(i).Al
+                    gridLetture(i + 1, 3).CellValue = ClGlobal.edificio.Consumi.Item(i).Durata
+                    gridLetture(i + 1, 4).CellValue = ClGlobal.edificio.Consumi.Item(i).GradiGiorno
+                    gridLetture(i + 1, 5).CellValue = ClGlobal.edificio.Consumi.Item(i).Consumo
+                    gridLetture(i + 1, 6).CellValue = ClGlobal.edificio.Consumi.Item(i).EnergiaConsumata
+                    gridLetture(i + 1, 7).CellValue = ClGlobal.edificio.Consumi.Item(i).TempMedia
+                    gridLetture(i + 1, 8).CellValue = ClGlobal.edificio.Consumi.Item(i).Ore
+                    gridLetture(i + 1, 11).CellValue = ClGlobal.edificio.Consumi.Item(i).Note
                 Next
                 gridLetture.EndUpdate()
                 MettiRighe()
