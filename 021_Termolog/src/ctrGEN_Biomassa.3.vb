@@ -124,12 +124,13 @@ Partial Public Class ctrGEN_Biomassa
             PanelPnCasiPrioritaACS_SEMP.Visible = True
             PanelPnCasiPrioritaACS_B2Nominale.Visible = True
             PanelPnCasiPrioritaACS_B2Intermedia.Visible = True
+            If Not TabControlPotenze.TabPages.Contains(TabPagePotenzeACS) Then TabControlPotenze.TabPages.Add(TabPagePotenzeACS)
         Else
             PanelPnCasiPrioritaACS_SEMP.Visible = False
             PanelPnCasiPrioritaACS_B2Nominale.Visible = False
             PanelPnCasiPrioritaACS_B2Intermedia.Visible = False
-            ' The hot-water power page is removed rather than hidden. The True branch does not add
-            ' it back.
+            ' The hot-water power page is removed rather than hidden. The True branch adds it
+            ' back when it is missing.
             TabControlPotenze.TabPages.Remove(TabPagePotenzeACS)
         End If
 
