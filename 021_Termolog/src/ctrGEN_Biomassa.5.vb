@@ -8,13 +8,13 @@ Partial Public Class ctrGEN_Biomassa
 
 
     ''' <summary>
-    ''' Errors inside SalvaXML are skipped by On Error Resume Next, so the result is always True.
+    ''' Errors inside SalvaXML are caught by On Error Resume Next and reported as a False result.
     ''' </summary>
     Public Function RegistraXML(GUID_XML As String) As Boolean
         On Error Resume Next
 
         istanzaGeneratore.SalvaXML(GUID_XML)
-        Return True
+        Return Err.Number = 0
     End Function
 
     Public Function RegistraGeneratore() As Boolean

@@ -141,7 +141,7 @@ Public Class ctrGEN_Elettrico
 
         istanzaGeneratore.SalvaXML(GUID_XML)
 
-        Return True
+        Return Err.Number = 0
     End Function
 
     Public Function RegistraGeneratore() As Boolean
