@@ -180,9 +180,9 @@ Partial Public Class ctrGEN_Biomassa
         If a = 0 And b = 0 And c = 0 Then
             Waux = 0
         Else
-            ' Fn is divided by 1000 before the power. With Fn 24000, atmospheric: 20 + 0.1 * 24 =
+            ' Fn is already in kW and enters the power as it is. With Fn 24, atmospheric: 20 + 0.1 * 24 =
             ' 22.4. Otherwise: 15 * 24^0.48 ≈ 15 * 4.60 ≈ 69.0.
-            Waux = a + b * ((Fn / 1000) ^ c)
+            Waux = a + b * (Fn ^ c)
         End If
 
 
@@ -280,7 +280,7 @@ Partial Public Class ctrGEN_Biomassa
         If a = 0 And b = 0 And c = 0 Then
             Waux = 0
         Else
-            ' Unlike the P0 and Pint versions, Fn enters here without dividing by 1000. With Fn
+            ' Unlike the P0 version, Fn enters here without dividing by 1000. With Fn
             ' 24, atmospheric: 40 + 0.35 * 24 = 48.4. Otherwise: 45 * 24^0.48 ≈ 207.
             Waux = a + b * (Fn ^ c)
         End If
