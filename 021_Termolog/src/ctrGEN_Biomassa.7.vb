@@ -17,7 +17,7 @@ Partial Public Class ctrGEN_Biomassa
     ''' <remarks></remarks>
     Private Sub SelezionaGeneratoreDaArchivio()
         ' Gestione degli errori per le sezioni successive
-        On Error Resume Next
+        On Error GoTo ErroreImportazione
 
         ' Controllo che le temperature del progetto siano state inserite correttamente
         If FrameTACS_B2_B3.Visible Then  ' Se è abilitata la sezione ACS ...
@@ -114,26 +114,8 @@ Partial Public Class ctrGEN_Biomassa
                     End If
                 End If
 
-                ' Under the On Error Resume Next at the top of this method, a statement that
-                ' throws is skipped and the next one runs. A failed folder creation or download
-                ' therefore does not stop the remaining fields from being filled.
-                Dim nomeimmaginestampa As String = System.IO.Path.GetFileName(gen_da_importare.Immagine)
-                Dim immaginedacaricare As String = IO.Path.Combine(Programma.Folder_Web, nomeimmaginestampa)
-                If Not System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(immaginedacaricare)) Then
-                    System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(immaginedacaricare))
-                End If
-                Dim immaginescaricata = gen_da_importare.Immagine
-                ' Backslashes become slashes so the stored path can be passed to DownloadFile as
-                ' an address.
-                immaginescaricata = Replace(immaginescaricata, "\", "/")
-                ' An empty image path skips the download, but the folder above is still created.
-                If Not String.IsNullOrEmpty(immaginescaricata) Then
-                    ' The file is downloaded only when no local copy exists and a connection is
-                    ' detected, so an image already in the folder is never replaced.
-                    If Not IO.File.Exists(immaginedacaricare) And Programma.ConnessoInternet(False, "") Then
-                        My.Computer.Network.DownloadFile(immaginescaricata, immaginedacaricare)
-                    End If
-                End If
+                ' The picture is copied by ScaricaImmagine, whose errors do not stop the import.
+                ScaricaImmagine(gen_da_importare)
 
                 ' This is set when method A meets a stove or fireplace. That case fills no method
                 ' A fields, and the flag suppresses the final success message.
@@ -528,6 +510,34 @@ Partial Public Class ctrGEN_Biomassa
                 lockPn_Semp.Locked = False
             End If
         End Using
+        Exit Sub
+ErroreImportazione:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+    End Sub
+
+    ''' <summary>
+    ''' Under On Error Resume Next, a statement that throws is skipped and the next one runs. A
+    ''' failed folder creation or download therefore does not stop the import of the fields.
+    ''' </summary>
+    Private Sub ScaricaImmagine(gen_da_importare As Generatore)
+        On Error Resume Next
+        Dim nomeimmaginestampa As String = System.IO.Path.GetFileName(gen_da_importare.Immagine)
+        Dim immaginedacaricare As String = IO.Path.Combine(Programma.Folder_Web, nomeimmaginestampa)
+        If Not System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(immaginedacaricare)) Then
+            System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(immaginedacaricare))
+        End If
+        Dim immaginescaricata = gen_da_importare.Immagine
+        ' Backslashes become slashes so the stored path can be passed to DownloadFile as
+        ' an address.
+        immaginescaricata = Replace(immaginescaricata, "\", "/")
+        ' An empty image path skips the download, but the folder above is still created.
+        If Not String.IsNullOrEmpty(immaginescaricata) Then
+            ' The file is downloaded only when no local copy exists and a connection is
+            ' detected, so an image already in the folder is never replaced.
+            If Not IO.File.Exists(immaginedacaricare) And Programma.ConnessoInternet(False, "") Then
+                My.Computer.Network.DownloadFile(immaginescaricata, immaginedacaricare)
+            End If
+        End If
     End Sub
 
 End Class
