@@ -144,11 +144,6 @@ Public Class ctrGEN_Cogeneratori
     Private Function Registra() As Boolean
         On Error Resume Next
         Dim i As Integer
-        ' Every unit gets the same supply and return temperature.
-        For i = 0 To istanzaCogeneratori.Cogeneratori.Count - 1
-            istanzaCogeneratori.Cogeneratori(i).T_CG_out_max = CDbl(txtTMandataProgetto.Text)
-            istanzaCogeneratori.Cogeneratori(i).T_d_out_avg = CDbl(txtTRitornoProgetto.Text)
-        Next
         ' An empty unit list cannot be saved.
         If istanzaCogeneratori.Cogeneratori.Count > 0 Then
             If txtTMandataProgetto.Text = "" Then
@@ -189,6 +184,11 @@ Public Class ctrGEN_Cogeneratori
             MsgBox(My.Resources.E_necessario_inserire_i_genera, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
             Return False
         End If
+        ' Every unit gets the same supply and return temperature.
+        For i = 0 To istanzaCogeneratori.Cogeneratori.Count - 1
+            istanzaCogeneratori.Cogeneratori(i).T_CG_out_max = CDbl(txtTMandataProgetto.Text)
+            istanzaCogeneratori.Cogeneratori(i).T_d_out_avg = CDbl(txtTRitornoProgetto.Text)
+        Next
         FlipModificato(False)
         Return True
     End Function
@@ -213,13 +213,13 @@ Public Class ctrGEN_Cogeneratori
     End Function
 
     ''' <summary>
-    ''' Returns True in every case, since On Error Resume Next continues past any failure in
-    ''' SalvaXML.
+    ''' Returns False when SalvaXML fails; On Error Resume Next records the failure in Err.
     ''' </summary>
     Public Function RegistraXML(ByVal GUID_XML As String) As Boolean
         On Error Resume Next
+        Err.Clear()
         istanzaCogeneratori.SalvaXML(GUID_XML)
-        Return True
+        Return Err.Number = 0
     End Function
 
     Private Sub Nuovo()
@@ -229,7 +229,7 @@ Public Class ctrGEN_Cogeneratori
         ' The default name numbers the new unit after the existing ones, so with 2 units it
         ' becomes 3.
         frm.CtrCogeneratore1.txtNomeGeneratore.Text = My.Resources.Cogeneratore & (istanzaCogeneratori.Cogeneratori.Count + 1).ToString("0")
-        frm.CtrCogeneratore1.noUnità = (istanzaCogeneratori.Cogeneratori.Count > 1)
+        frm.CtrCogeneratore1.noUnità = (istanzaCogeneratori.Cogeneratori.Count > 0)
         ' Once units exist, the fuel is locked to the fuel of the first unit.
         If istanzaCogeneratori.Cogeneratori.Count > 0 Then
             frm.CtrCogeneratore1.cmbTipoCombustibile.Text = istanzaCogeneratori.Cogeneratori(0).Combustibile
@@ -248,6 +248,7 @@ Public Class ctrGEN_Cogeneratori
             Call Mostra()
             FlipModificato(True)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub Modifica()
@@ -275,6 +276,7 @@ Public Class ctrGEN_Cogeneratori
             Call Mostra()
             FlipModificato(True)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub Elimina()

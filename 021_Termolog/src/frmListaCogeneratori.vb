@@ -120,16 +120,6 @@ Public Class frmListaCogeneratori
 
         Dim i As Integer
 
-        ' Every unit is given the same supply and return temperatures, so the two boxes hold one
-        ' shared value for the whole list.
-        For i = 0 To istanzaCogeneratori.Cogeneratori.Count - 1
-
-            istanzaCogeneratori.Cogeneratori.Item(i).T_CG_out_max = txtTMandataProgetto.Text
-            istanzaCogeneratori.Cogeneratori.Item(i).T_d_out_avg = txtTRitornoProgetto.Text
-
-        Next
-
-
         ' Checks run only when at least one unit exists. With an empty list the form closes
         ' without looking at the boxes.
         If istanzaCogeneratori.Cogeneratori.Count > 0 Then
@@ -186,6 +176,14 @@ Public Class frmListaCogeneratori
 
         End If
 
+        ' Every unit is given the same supply and return temperatures, so the two boxes hold one
+        ' shared value for the whole list.
+        For i = 0 To istanzaCogeneratori.Cogeneratori.Count - 1
+
+            istanzaCogeneratori.Cogeneratori.Item(i).T_CG_out_max = txtTMandataProgetto.Text
+            istanzaCogeneratori.Cogeneratori.Item(i).T_d_out_avg = txtTRitornoProgetto.Text
+
+        Next
 
         Return True
 
@@ -223,7 +221,7 @@ Public Class frmListaCogeneratori
 
         Dim frmCG As New frmCogenerazione(Edificio, folderTemp, progettoCorrente, cg)
         frmCG.CtrCogeneratore1.txtNomeGeneratore.Text = "Cogeneratore " & (istanzaCogeneratori.Cogeneratori.Count + 1).ToString("0")
-        frmCG.CtrCogeneratore1.noUnità = istanzaCogeneratori.Cogeneratori.Count > 1
+        frmCG.CtrCogeneratore1.noUnità = istanzaCogeneratori.Cogeneratori.Count > 0
         ' Once a unit exists, a new unit takes the first unit's fuel and cannot change it.
         If istanzaCogeneratori.Cogeneratori.Count > 0 Then
             frmCG.CtrCogeneratore1.cmbTipoCombustibile.Text = istanzaCogeneratori.Cogeneratori(0).Combustibile
@@ -239,6 +237,7 @@ Public Class frmListaCogeneratori
             istanzaCogeneratori.Cogeneratori.Add(cg)
             Mostra()
         End If
+        frmCG.Dispose()
 
     End Sub
 
@@ -273,6 +272,7 @@ Public Class frmListaCogeneratori
         If frmCG.ShowDialog = DialogResult.OK Then
             Mostra()
         End If
+        frmCG.Dispose()
 
     End Sub
 
