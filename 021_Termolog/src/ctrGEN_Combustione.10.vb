@@ -171,7 +171,7 @@ Partial Public Class ctrGEN_Combustione
         Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31 = chk31.Checked
         If Me.istanzaGeneratore.Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
             Prospetto31_ACS = False
-            If Not Edificio.CENTRALIZZATO_ACS And Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31 Then
+            If Not Edificio.CENTRALIZZATO_ACS AndAlso Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza) IsNot Nothing AndAlso Edificio.CentraliTermiche.Find(istanzaGeneratore.GUID_appartenenza).bool31 Then
                 Prospetto31_ACS = True
             End If
         End If

@@ -356,7 +356,7 @@ Partial Public Class ctrGEN_Combustione
 
             ' Prospetto31_ACS also needs the plant's bool31 flag, so the checkbox can be visible
             ' while the flag is still False.
-            If Not Edificio.CENTRALIZZATO_ACS And Edificio.CentraliTermiche.Find(Me.istanzaGeneratore.GUID_appartenenza).bool31 Then
+            If Not Edificio.CENTRALIZZATO_ACS AndAlso Edificio.CentraliTermiche.Find(Me.istanzaGeneratore.GUID_appartenenza) IsNot Nothing AndAlso Edificio.CentraliTermiche.Find(Me.istanzaGeneratore.GUID_appartenenza).bool31 Then
                 Me.Prospetto31_ACS = True
             End If
         End If
