@@ -11,11 +11,10 @@ Partial Public Class ctrGEN_Combustione
 
     ''' <summary>
     ''' Returns False and saves nothing of its own if either embedded control fails to save or the
-    ''' field check fails. Under On Error Resume Next, a step that raises an error is skipped and
-    ''' the method goes on, so it still returns True.
+    ''' field check fails. If any step raises an error, the method stops there and returns False.
     ''' </summary>
     Public Function RegistraGeneratore() As Boolean
-        On Error Resume Next
+        On Error GoTo ErroreRegistrazione
         RegistraGeneratore = False
 
         ' The embedded controls save before controlliCampi runs. If the check then fails, their
@@ -41,8 +40,8 @@ Partial Public Class ctrGEN_Combustione
         End If
 
         ' The selected item must be a clElementoComboInfoAggiuntiva. Its InfoAggiuntiva is stored
-        ' as the fuel's lower calorific value on the next line. If the cast fails, both
-        ' assignments are skipped and the old values remain.
+        ' as the fuel's lower calorific value on the next line. If the cast fails, the save
+        ' stops and returns False.
         istanzaGeneratore.Combustibile = CType(cmbTipoCombustibile.SelectedItem, clElementoComboInfoAggiuntiva).Text
         istanzaGeneratore.PotCalInf_Combustibile = CType(cmbTipoCombustibile.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva
 
@@ -156,7 +155,7 @@ Partial Public Class ctrGEN_Combustione
         istanzaGeneratore.TemperaturaMandataProgetto = txtTMandataProgetto.TextBox.Value
         istanzaGeneratore.TemperaturaRitornoProgetto = txtTRitornoProgetto.TextBox.Value
         ' Taken from the label text, so the label must hold a value that converts to the
-        ' property's type. A text that cannot be converted is skipped by the error handler.
+        ' property's type. A text that cannot be converted stops the save and returns False.
         istanzaGeneratore.TemperaturaMediaProva = lblTMediaProva.Text
 
         istanzaGeneratore.cmbVersioneACS_31 = cmbVersioneACS_31.SelectedIndex
@@ -201,15 +200,19 @@ Partial Public Class ctrGEN_Combustione
         FlipModificato(False)
 
         Return True
+ErroreRegistrazione:
+        Return False
     End Function
 
     ''' <summary>
-    ''' Always returns True. An error inside SalvaXML is skipped by the error handler and not
-    ''' reported to the caller.
+    ''' Returns False if SalvaXML raises an error, True otherwise.
     ''' </summary>
     Public Function RegistraXML(ByVal GUID_XML As String) As Boolean
-        On Error Resume Next
-        istanzaGeneratore.SalvaXML(GUID_XML)
+        Try
+            istanzaGeneratore.SalvaXML(GUID_XML)
+        Catch
+            Return False
+        End Try
         Return True
     End Function
 
