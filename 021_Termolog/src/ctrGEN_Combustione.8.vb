@@ -11,10 +11,9 @@ Partial Public Class ctrGEN_Combustione
 
 #Region "ctrGEN_Combustione"
     Private Sub SelezionaGeneratoreDaArchivio()
-        ' With Resume Next, a statement that raises an error is skipped and the method carries on
-        ' with the next one. A failing conversion or a missing archive value therefore leaves some
-        ' fields as they were instead of stopping the fill.
-        On Error Resume Next
+        ' A statement that raises an error stops the method and the error is shown to the user.
+        ' A failing conversion or a missing archive value therefore stops the fill with a message.
+        On Error GoTo ErroreSelezione
         If Me.FrameTACS_B2_B3.Visible Then
             ' Only a negative water temperature blocks the selection; zero is accepted.
             If CDbl(Me.txtTeta_w_gn_w.TextBox.Value) < 0 Then
@@ -504,6 +503,9 @@ Partial Public Class ctrGEN_Combustione
             Me.lockB3_ficn.Locked = False
             Me.lockB3_Eta.Locked = False
         End If
+        Exit Sub
+ErroreSelezione:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "TERMOLOG")
     End Sub
 
 #End Region
