@@ -149,7 +149,7 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
             PanelOggettointer.Visible = False
         End If
 
-        If ClGlobal.prog.SuperBonusProgettista Then
+        If ClGlobal.prog.SuperBonusProgettista Or ClGlobal.prog.SoloCERTIFICAZIONE Then
             PanelOggettointer.Visible = False
         End If
 
@@ -352,7 +352,6 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
 
     Private Sub btnChiedi_Click(sender As Object, e As EventArgs) Handles btnChiedi.Click
         Immagine_Chiedi()
-        FlipModificato(True)
     End Sub
 
     Private Sub btnElimina_Click(sender As Object, e As EventArgs) Handles btnElimina.Click
@@ -384,6 +383,7 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
         If nomeFileImmagine <> "" Then
             Me.txtImmagineAlternativa.Text = nomeFileImmagine
             Immagine_Anteprima(nomeFileImmagine)
+            FlipModificato(True)
         End If
     End Sub
 
@@ -394,6 +394,8 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
             ' rather than scaled.
             Me.pctImmagine.SizeMode = PictureBoxSizeMode.CenterImage
             Me.pctImmagine.Image = Immagini.CaricaImmagine(nome)
+        Else
+            Me.pctImmagine.Image = Nothing
         End If
     End Sub
 
