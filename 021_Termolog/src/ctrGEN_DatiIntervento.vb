@@ -46,7 +46,7 @@ Public Class ctrGEN_DatiIntervento
             txtCategoria.Items.Add("Teleriscaldamento (solo in caso di distacco obbligato)")
             txtCategoria.Items.Add("Impianto a biomassa")
             txtCategoria.Items.Add("Boiler elettrico")
-            txtCategoria.Items.Add("Impianto a biomassa")
+            txtCategoria.Items.Add("Scaldacqua a pompa di calore")
             txtCategoria.Items.Add("Scaldacqua gas / gasolio")
             txtCategoria.Items.Add("Altro")
             ' Defaults to the last entry, "Altro".

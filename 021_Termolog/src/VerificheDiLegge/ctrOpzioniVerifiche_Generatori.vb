@@ -685,7 +685,7 @@ Public Class ctrOpzioniVerifiche_Generatori
         cb.Items.Add("Teleriscaldamento (solo in caso di distacco obbligato)")
         cb.Items.Add("Impianto a biomassa")
         cb.Items.Add("Boiler elettrico")
-        cb.Items.Add("Impianto a biomassa")
+        cb.Items.Add("Scaldacqua a pompa di calore")
         cb.Items.Add("Scaldacqua gas / gasolio")
         cb.Items.Add("Altro")
 
