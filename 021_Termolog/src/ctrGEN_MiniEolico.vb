@@ -266,6 +266,7 @@ Public Class ctrGEN_MiniEolico
         If Valore <= 0 Then
             MsgBox(My.Resources.Indica_la_producibilità_del_ge, MsgBoxStyle.Information, My.Resources.Attenzione)
             txtQEolico_1.Focus()
+            Return False
         End If
 
 
