@@ -299,7 +299,7 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
                 If istanzaGeneratore.boolHoAccumulo_2013 Then
                     txtTPozzoCaldo_ACS.TextBox.Value = PEdificio.Accumuli.Find(istanzaGeneratore.GUID_ACCUMULO_2013).Teta_s
                 Else
-                    If CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Aria Or CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Aria Then
+                    If CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.Aria Or CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaInternaIndipClima Then
                         MsgBox(My.Resources.E_necessario_impostare_l_accum, vbInformation, My.Resources.Attenzione)
                     End If
                     txtTPozzoCaldo_ACS.TextBox.Value = 0
@@ -776,7 +776,9 @@ Public Class ctrGEN_PompaCalore_ImpiantoCorrente
         On Error Resume Next
         ' The form is written back into the instance first, so the XML stored below reflects the
         ' screen.
-        RegistraGeneratore()
+        If Not RegistraGeneratore() Then
+            Exit Sub
+        End If
         Dim tmpGeneratore As New Archivi.Elementi.Generatore
         tmpGeneratore.Marca = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtMarca.Text
         tmpGeneratore.Nome = CtrPompaDiCalore1.CtrGEN_DatiAggiuntiviDocumenti1.txtModello.Text

@@ -572,7 +572,7 @@ Public Class frmPompaDiCalore
                     ' Teta_s.
                     txtTPozzoCaldo_ACS.Value = Edificio.Accumuli.Find(CtrPompaDiCalore1.istanzaGeneratore.GUID_ACCUMULO_2013).Teta_s
                 Else
-                    If CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna Or CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna Then
+                    If CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaEsterna Or CtrPompaDiCalore1.istanzaGeneratore.FonteEnergia = clPompaDiCalore.E_FonteEnergia.AriaInternaIndipClima Then
                         MsgBox(My.Resources.E_necessario_impostare_l_accum, vbInformation, My.Resources.Attenzione)
                     End If
                     ' Without a storage the field is left at 0, which the hot-water check rejects
