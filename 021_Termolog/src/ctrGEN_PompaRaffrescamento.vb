@@ -173,7 +173,7 @@ Public Class ctrGEN_PompaRaffrescamento
         On Error Resume Next
         istanzaGeneratore.SalvaXML(GUID_XML)
 
-        Return True
+        Return Err.Number = 0
     End Function
 
     ''' <summary>
