@@ -182,7 +182,7 @@ Public Class ctrGEN_Teleriscaldamento
     Public Function RegistraXML(ByVal GUID_XML As String) As Boolean
         On Error Resume Next
         istanzaGeneratore.SalvaXML(GUID_XML)
-        Return True
+        Return Err.Number = 0
     End Function
 
     ''' <summary>
