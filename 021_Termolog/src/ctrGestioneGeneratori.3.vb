@@ -335,14 +335,12 @@ Partial Public Class ctrGestioneGeneratori
 
             'La condizione si verifica quando si carica il controllo
             pStoCaricando = True
-            ' Both checks run in sequence, so an index of 1 is set to 0, and an index of 0 is set
-            ' to 1 and then straight back to 0. Raising pStoCaricando makes the re-entrant
+            ' Only one check applies, so an index of 1 is set back to 0, and an index of 0 is set
+            ' back to 1. Raising pStoCaricando makes the re-entrant
             ' SelectedIndexChanged, whenever its check passes, exit before recomputing or saving.
             If Me.cmbPrioritàCT.SelectedIndex = 0 Then
                 Me.cmbPrioritàCT.SelectedIndex = 1
-            End If
-
-            If Me.cmbPrioritàCT.SelectedIndex = 1 Then
+            ElseIf Me.cmbPrioritàCT.SelectedIndex = 1 Then
                 Me.cmbPrioritàCT.SelectedIndex = 0
             End If
             pStoCaricando = False
@@ -369,11 +367,10 @@ Partial Public Class ctrGestioneGeneratori
 
             'La condizione si verifica quando si carica il controllo
             pStoCaricando = True
-            ' Same sequence as the heating plant priority: 1 becomes 0, and 0 goes to 1 and back
-            ' to 0. pStoCaricando stops the re-entrant events from recomputing or writing to the
+            ' Same sequence as the heating plant priority: 1 becomes 0, and 0 becomes 1.
+            ' pStoCaricando stops the re-entrant events from recomputing or writing to the
             ' database.
-            If Me.cmbPriorità.SelectedIndex = 0 Then Me.cmbPriorità.SelectedIndex = 1
-            If Me.cmbPriorità.SelectedIndex = 1 Then Me.cmbPriorità.SelectedIndex = 0
+            If Me.cmbPriorità.SelectedIndex = 0 Then Me.cmbPriorità.SelectedIndex = 1 Else If Me.cmbPriorità.SelectedIndex = 1 Then Me.cmbPriorità.SelectedIndex = 0
 
             pStoCaricando = False
 
