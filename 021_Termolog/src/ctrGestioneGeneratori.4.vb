@@ -17,7 +17,7 @@ Partial Public Class ctrGestioneGeneratori
         ' ToolStrip_Confronta is only visible in an improvement scenario (see New_Load). Outside
         ' that mode, nodes tagged 0 open nothing.
         If ToolStrip_Confronta.Visible = False Then
-            If AdvTree1.SelectedNode.Tag = 0 Then
+            If AdvTree1.SelectedNode.Tag Is Nothing OrElse (IsNumeric(AdvTree1.SelectedNode.Tag) AndAlso AdvTree1.SelectedNode.Tag = 0) Then
                 Exit Sub
             End If
         End If
