@@ -174,11 +174,11 @@ Partial Public Class ctrGestioneGeneratori
                 ' makes Add raise an error, which is skipped, leaving that system out.
                 listaSIh_ordinato.Add(IIf(z.boolSI_H_ConPriorita, rH.NPriorita_SI_utilizzato - 1, i), listaSIH(i))
             Next
-            ' The indexer of a SortedList takes a key, not a position, so this loop reaches every
-            ' entry only while the keys run 0 to Count-1.
+            ' Values is read by position, so this loop reaches every entry in key order even when
+            ' the keys have gaps.
             For i = 0 To listaSIh_ordinato.Count - 1
-                If z.Get_Utilizza_Un_SI_H(listaSIh_ordinato(i).GUID, "STATODIFATTO") Then
-                    If Centrale.GUID_SI_H = listaSIh_ordinato(i).GUID Then
+                If z.Get_Utilizza_Un_SI_H(listaSIh_ordinato.Values(i).GUID, "STATODIFATTO") Then
+                    If Centrale.GUID_SI_H = listaSIh_ordinato.Values(i).GUID Then
                         Return True
                     End If
                 End If
@@ -254,11 +254,11 @@ Partial Public Class ctrGestioneGeneratori
                 ' collection index. A duplicate key makes Add fail and that system is skipped.
                 listaSIC_ordinato.Add(IIf(z.boolSI_C_ConPriorita, rC.NPriorita_SI_utilizzato - 1, i), listaSIC(i))
             Next
-            ' The same key-lookup rule as for heating applies: keys must run 0 to Count-1.
+            ' As for heating, Values is read by position, so gaps in the keys do not matter.
             For i = 0 To listaSIC_ordinato.Count - 1
-                If z.Get_Utilizza_Un_SI_C(listaSIC_ordinato(i).GUID, "STATODIFATTO") Then
+                If z.Get_Utilizza_Un_SI_C(listaSIC_ordinato.Values(i).GUID, "STATODIFATTO") Then
 
-                    If Centrale.GUID_SI_C = listaSIC_ordinato(i).GUID Then
+                    If Centrale.GUID_SI_C = listaSIC_ordinato.Values(i).GUID Then
                         Return True
                     End If
                 End If

@@ -208,9 +208,9 @@ Public Class ctrSI_Connessioni
                     'Popolo griglia con la ramificazioni ordinate per priorita se presente
                     idx = 1
                     num_ram = 0
-                    ' orderedList(ii) looks up by key, not by position, so this loop matches the
-                    ' list only while the keys run from 0 to Count-1 with none missing.
-                    For ii As Integer = 0 To orderedList.Count - 1
+                    ' orderedList(ii) looks up by key, so the loop runs over the keys themselves,
+                    ' in order, even when some are missing.
+                    For Each ii As Integer In orderedList.Keys
                         ' When idZona is set, every active system is listed for that zone.
                         ' Otherwise only the systems the zone uses in the STATODIFATTO state get a
                         ' row.
@@ -685,7 +685,7 @@ Public Class ctrSI_Connessioni
                     'Popolo griglia con la ramificazioni ordinate per priorita se presente
                     idx = 1
                     num_ram = 0
-                    For ii As Integer = 0 To orderedList.Count - 1
+                    For Each ii As Integer In orderedList.Keys
                         If idZona <> 0 Or LaZona.Get_Utilizza_Un_SI_C(orderedList(ii).GUID, "STATODIFATTO") Then
                             num_ram = num_ram + 1
                             i += 1

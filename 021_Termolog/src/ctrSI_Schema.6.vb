@@ -336,10 +336,9 @@ Partial Public Class ctrSI_Schema
                     S.Add(IIf(zona.boolSI_H_ConPriorita, CType(ramificazione, TERMOLOG.Archivi.cl_Ramificazione).NPriorita_SI_utilizzato - 1, y), SI(y))
                 Next
 
-                ' S(k) looks up by key, not by position. This loop therefore relies on the keys
-                ' being exactly 0 to Count-1, as priorities 1..n give, and it visits systems in
-                ' key order.
-                For k As Integer = 0 To S.Count - 1
+                ' S(k) looks up by key, not by position, so the loop runs over the keys
+                ' themselves and visits systems in key order, even when some are missing.
+                For Each k As Integer In S.Keys
                     ' With a zone selected (IdZonaSelezionata nonzero), every active system
                     ' counts, whether or not this zone uses it.
                     If IdZonaSelezionata <> 0 Or zona.Get_Utilizza_Un_SI_H(S(k).GUID, "STATODIFATTO") Then
