@@ -95,7 +95,7 @@ Partial Public Class ctrGestioneGeneratori
         If nodo.Nodes.Count > 0 Then
             For Each n As DevComponents.AdvTree.Node In nodo.Nodes
                 For accN As Integer = 0 To pEdificio.Accumuli.Count - 1
-                    If pEdificio.Accumuli(accN).GUID = AdvTree1.SelectedNode.Name Then
+                    If pEdificio.Accumuli(accN).GUID = n.Name Then
                         pEdificio.Accumuli.RemoveAt(accN)
                         Exit For
                     End If
@@ -115,7 +115,7 @@ Partial Public Class ctrGestioneGeneratori
                     If AdvTree1.Nodes(0).Nodes(t).Nodes.Count > 0 Then
                         For Each n As DevComponents.AdvTree.Node In AdvTree1.Nodes(0).Nodes(t).Nodes
                             For accN As Integer = 0 To pEdificio.Accumuli.Count - 1
-                                If pEdificio.Accumuli(accN).GUID = AdvTree1.Nodes(0).Nodes(t).Name Then
+                                If pEdificio.Accumuli(accN).GUID = n.Name Then
                                     pEdificio.Accumuli.RemoveAt(accN)
                                     Exit For
                                 End If
