@@ -391,6 +391,20 @@ Partial Public Class ctrGestioneGeneratori
             pCentrale.CostoNonMiTE = CType(txtCostoNonMite.Value, Single)
             pCentrale.IVA = CType(txtCostoIVA.Value, Single)
         End If
+        Dim EdificioNonDotato As Boolean
+        EdificioNonDotato = False
+        ' The project can mark a service as absent. If any service this plant provides is marked
+        ' that way, the user is warned and may cancel. Otherwise saving goes on.
+        If pCentrale.Serve_H Then EdificioNonDotato = EdificioNonDotato Or pProgettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013
+        If pCentrale.Serve_W Then EdificioNonDotato = EdificioNonDotato Or pProgettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013
+        If pCentrale.Serve_C Then EdificioNonDotato = EdificioNonDotato Or pProgettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013
+        If EdificioNonDotato Then
+            stringaDestinazione = "Nel menu relazione uno dei servizi della centrale è indicato come assente." + vbCrLf +
+                                  "Correggi i servizi della centrale lasciando solo quelli attivi, altrimenti la centrale verrà esclusa dal calcolo per tutti i servizi svolti."
+
+            If MsgBox(stringaDestinazione + vbCrLf + My.Resources._Vuoi_proseguire, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Function
+        End If
+
         If pNuovoInserimentoCentrale Then
             ' Added only if absent, so saving the same new plant twice does not add it twice.
             If pEdificio.CentraliTermiche.Find(pCentrale.GUID) Is Nothing Then
@@ -483,20 +497,6 @@ Partial Public Class ctrGestioneGeneratori
                     pCentrale.GuidIbrida = String.Empty
                 End If
             End If
-        End If
-
-        Dim EdificioNonDotato As Boolean
-        EdificioNonDotato = False
-        ' The project can mark a service as absent. If any service this plant provides is marked
-        ' that way, the user is warned and may cancel. Otherwise saving goes on.
-        If pCentrale.Serve_H Then EdificioNonDotato = EdificioNonDotato Or pProgettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013
-        If pCentrale.Serve_W Then EdificioNonDotato = EdificioNonDotato Or pProgettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013
-        If pCentrale.Serve_C Then EdificioNonDotato = EdificioNonDotato Or pProgettoCorrente.EdificioNonDotatoDiImpianto_RAFF_2013
-        If EdificioNonDotato Then
-            stringaDestinazione = "Nel menu relazione uno dei servizi della centrale è indicato come assente." + vbCrLf +
-                                  "Correggi i servizi della centrale lasciando solo quelli attivi, altrimenti la centrale verrà esclusa dal calcolo per tutti i servizi svolti."
-
-            If MsgBox(stringaDestinazione + vbCrLf + My.Resources._Vuoi_proseguire, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Function
         End If
 
         ' Listener reset and the modified flag are cleared only here, after every check has
