@@ -249,7 +249,7 @@ Public Class ctrGridStampaAutomatica
 
         Me.gridStrutture.ColStyles(1).CellType = "Static"
         Me.gridStrutture.ColStyles(2).CellType = "Static"
-        Me.gridStrutture.ColStyles(2).CellType = "Static"
+        Me.gridStrutture.ColStyles(3).CellType = "Static"
         Me.gridStrutture.ColStyles(1).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
         Me.gridStrutture.ColStyles(2).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
 
