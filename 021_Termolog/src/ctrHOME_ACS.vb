@@ -42,7 +42,8 @@ Public Class ctrHOME_ACS
     Private Sub CtrLeZone1_Registra() Handles CtrLeZone_Servizio_W1.Registra
         On Error Resume Next
         ' On failure the editor stays unlocked, so the user can correct and retry.
-        If CtrLeZone_Servizio_W1.RegistraModifiche() Then
+        Dim salvato As Boolean = CtrLeZone_Servizio_W1.RegistraModifiche()
+        If salvato Then
             CtrLeZone_Servizio_W1.VaiInLock(True, False)
             RaiseEvent Aggiorna(True)
             Exit Sub
@@ -53,7 +54,8 @@ Public Class ctrHOME_ACS
     Public Function Registra() As Boolean
         On Error Resume Next
         ' Unlike the Registra handler, this raises no Aggiorna, so the caller must refresh.
-        If CtrLeZone_Servizio_W1.RegistraModifiche() Then
+        Dim salvato As Boolean = CtrLeZone_Servizio_W1.RegistraModifiche()
+        If salvato Then
             CtrLeZone_Servizio_W1.VaiInLock(True, False)
 
         Else
