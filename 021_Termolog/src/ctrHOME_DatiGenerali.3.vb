@@ -217,6 +217,7 @@ Partial Public Class ctrHOME_DatiGenerali
         On Error Resume Next
         ' The previous selection index is saved before the list is rebuilt.
         Dim y As Integer = cmbIntervento.ComboBox.SelectedIndex
+        Dim testoPrecedente As String = cmbIntervento.ComboBox.Text
         cmbIntervento.ComboBox.BeginUpdate()
         cmbIntervento.ComboBox.Items.Clear()
         Dim infoInterventi() As String = clDati.TuttigliInterventiRispettoAlDecreto(ClGlobal.prog.SoloCERTIFICAZIONE, ClGlobal.prog.SuperBonus, ClGlobal.prog.Decreto)
@@ -237,16 +238,18 @@ Partial Public Class ctrHOME_DatiGenerali
                 cmbIntervento.ComboBox.SelectedIndex = 0
             End If
         End If
-        ' The previous index wins over the default when it still fits the new list. For example,
-        ' index 3 is restored in a 5-item list, but with 2 items the default from above stays.
-        If y >= 0 AndAlso y < cmbIntervento.ComboBox.Items.Count Then
-            cmbIntervento.ComboBox.SelectedIndex = y
+        ' The previous choice wins over the default when the new list still holds the same
+        ' entry and no diagnosis has started. Otherwise the choice from above stays.
+        If Not ClGlobal.prog.AvviatoDIAGNOSI AndAlso y >= 0 Then
+            Dim z As Integer = cmbIntervento.ComboBox.FindStringExact(testoPrecedente)
+            If z >= 0 Then cmbIntervento.ComboBox.SelectedIndex = z
         End If
         cmbIntervento.ComboBox.EndUpdate()
     End Sub
     Public Sub MostraSSuV()
-        Dim frmX As New frmSsuV
-        frmX.ShowDialog()
+        Using frmX As New frmSsuV
+            frmX.ShowDialog()
+        End Using
     End Sub
 
     Private Sub Mostra_Layout_Impostazioni()
