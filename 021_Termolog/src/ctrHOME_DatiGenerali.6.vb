@@ -21,10 +21,10 @@ Partial Public Class ctrHOME_DatiGenerali
         On Error Resume Next
 
         ' String.Compare is culture-sensitive and case-sensitive here, so a lowercase first letter
-        ' compares as less than its uppercase form and rejects the entry. This message ignores
-        ' silente.
+        ' compares as less than its uppercase form and rejects the entry. This message is
+        ' skipped when silente is set.
         If String.Compare(txtComune.Text.Substring(0, 1), txtComune.Text.Substring(0, 1).ToUpper) = -1 Then
-            MsgBox(My.Resources.Controlla_di_aver_selezionato_, vbInformation, "TERMOLOG")
+            If Not silente Then MsgBox(My.Resources.Controlla_di_aver_selezionato_, vbInformation, "TERMOLOG")
             txtComune.Focus()
             Return False
         End If
@@ -59,7 +59,9 @@ Partial Public Class ctrHOME_DatiGenerali
         On Error Resume Next
         ' Modificato is cleared and HoRegistrato raised only when saving succeeds. noevento
         ' suppresses the event.
-        If Me.RegistraRelazione = True Then
+        Dim esito As Boolean = False
+        esito = Me.RegistraRelazione
+        If esito = True Then
             Me.Modificato = False
             If Not noevento Then
                 RaiseEvent HoRegistrato()
