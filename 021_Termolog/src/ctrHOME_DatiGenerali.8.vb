@@ -103,7 +103,7 @@ Partial Public Class ctrHOME_DatiGenerali
 
             pctCopertina.Image = Immagini.CaricaImmagine(Path.Combine(Archivi.ClGlobal.folderTemp, ImmagineCopertinaCorrente))
         Else
-
+            Exit Sub
         End If
 
         FlipModificato(True)
@@ -464,6 +464,7 @@ Partial Public Class ctrHOME_DatiGenerali
                     Programma.opzioniGenerali.legge10.WarningMiTE = Not (fa.NonMostrare)
                     OpzioniNew.Salva()
                 End If
+                fa.Dispose()
             End If
         End If
         ' This runs whether the box was checked or unchecked, keeping the Superbonus control's
@@ -576,6 +577,7 @@ Partial Public Class ctrHOME_DatiGenerali
             FlipModificato(True)
             Mostra_Albedo()
         End If
+        fa.Dispose()
         fa = Nothing
     End Sub
 
