@@ -209,6 +209,7 @@ Partial Public Class ctrHOME_DatiGenerali
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim NV As New frmSetupTerreno
         NV.ShowDialog()
+        NV.Dispose()
     End Sub
 
     Private Sub pctCopertina_MouseEnter(sender As Object, e As EventArgs) Handles pctCopertina.MouseEnter
@@ -245,8 +246,9 @@ Partial Public Class ctrHOME_DatiGenerali
 
     Private Sub chkSuperBonus_CheckedChanged(sender As Object, e As EventArgs) Handles chkSuperBonus.CheckedChanged, chkAPE.CheckedChanged, chkDiagnosi.CheckedChanged, chkMillesimi.CheckedChanged, chkLegge10.CheckedChanged
         On Error Resume Next
-        ' Only a box becoming checked is handled. Unchecking changes nothing here.
-        If sender.checked = False Then Exit Sub
+        ' Only a box becoming checked is handled, except chkSuperBonus, whose unchecking also
+        ' refreshes the layout.
+        If sender.checked = False AndAlso sender IsNot chkSuperBonus Then Exit Sub
         ExpandablePanelInterevnto.SuspendLayout()
         Select Case True
             Case sender Is chkSuperBonus
