@@ -29,7 +29,7 @@ Public Class ctrHOME_ImpiantoC
         If CtrLeZone1.Modificato Then
             If MsgBox(My.Resources.Abbandonare_le_modifiche, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                 CtrLeZone1.VaiInLock(False, False)
-                CtrLeZone1.Seleziona_Primo(ctrLeZone_Servizio_C.E_COSA_STO_FACENDO.E_OPZIONI_GENERALI)
+                CtrLeZone1.Seleziona_Primo(ctrLeZone_Servizio_C.E_COSA_STO_FACENDO.E_IMPIANTO)
                 CtrLeZone1.MostraSelezione()
                 RaiseEvent Annulla()
             End If
