@@ -37,7 +37,7 @@ Public Class ctrHOME_Servizio_H
             ' With nothing to discard, the editor is locked and reselected silently, without
             ' MostraSelezione and without raising Annulla.
             Call CtrLeZone_Servizio_H.VaiInLock()
-            Call CtrLeZone_Servizio_H.Seleziona_Primo(ctrLeZone_Servizio_H.E_COSA_STO_FACENDO.E_IMPIANTO)
+            Call CtrLeZone_Servizio_H.Seleziona_Primo(ctrLeZone_Servizio_H.E_COSA_STO_FACENDO.E_SISTEMAIMPIANTISTICO)
         End If
     End Sub
 
@@ -58,7 +58,9 @@ Public Class ctrHOME_Servizio_H
     ''' </summary>
     Public Function Registra() As Boolean
         On Error Resume Next
-        If CtrLeZone_Servizio_H.RegistraModifiche Then
+        Dim salvato As Boolean = False
+        salvato = CtrLeZone_Servizio_H.RegistraModifiche
+        If salvato Then
             Call CtrLeZone_Servizio_H.VaiInLock()
             Return True
         Else
