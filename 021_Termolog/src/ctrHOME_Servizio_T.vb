@@ -66,7 +66,9 @@ Partial Public Class ctrHOME_Servizio_T
     ''' </summary>
     Public Function Registra() As Boolean
         On Error Resume Next
-        If Me.CtrLeZone_Servizio_T1.RegistraModifiche Then
+        Dim registrato As Boolean = False
+        registrato = Me.CtrLeZone_Servizio_T1.RegistraModifiche
+        If registrato Then
             Me.CtrLeZone_Servizio_T1.VaiInLock()
             Return True
         Else
