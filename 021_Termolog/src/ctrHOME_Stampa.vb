@@ -108,7 +108,7 @@ Public Class ctrHOME_Stampa
         Get
             ' For a file node, the type is the Tag of its parent group.
             If trv.SelectedNode Is Nothing Then Return E_STAMPE.NC
-            If trv.SelectedNode.Parent Is Nothing Then Return CInt(n.Tag) Else Return CInt(trv.SelectedNode.Parent.Tag)
+            If trv.SelectedNode.Parent Is Nothing Then Return CInt(trv.SelectedNode.Tag) Else Return CInt(trv.SelectedNode.Parent.Tag)
         End Get
     End Property
 
@@ -397,7 +397,7 @@ Public Class ctrHOME_Stampa
         If RulerBar1.Visible Then
             MsgBox("Termina le modifiche al documento corrente prima di chiedere la compilazione di un altro", MsgBoxStyle.Information, My.Resources.Attenzione)
         Else
-            RaiseEvent ChiediCompilazioneDocumento(sender.tag.ToString, New EventArgs)
+            RaiseEvent ChiediCompilazioneDocumento(If(TypeOf sender Is Button, CType(sender, Button).Tag, sender).ToString, New EventArgs)
         End If
 
     End Sub
@@ -1091,6 +1091,7 @@ Public Class ctrHOME_Stampa
                 ' Only an existing file is deleted. The node is removed in place, so the rest of
                 ' the tree and the revision counters stay as they were.
                 System.IO.File.Delete(fileName)
+                If File.Exists(fileName) Then Exit Sub
                 ris_n.Remove()
                 Modificato = False
             End If
@@ -1490,7 +1491,14 @@ Public Class ctrHOME_Stampa
 
         Else
             ' Cancelled navigations, such as those ended by Stop in LoadURL, are not logged.
-            If e.WebErrorStatus = CoreWebView2WebErrorStatus.OperationCanceled Then Return
+            If e.WebErrorStatus = CoreWebView2WebErrorStatus.OperationCanceled Then
+                If UrlQueued.Count > 0 Then
+                    Dim url As String = UrlQueued(UrlQueued.Count - 1)
+                    UrlQueued.Clear()
+                    LoadURL(url)
+                End If
+                Return
+            End If
 
             LogWriter.Log.WriteMessage(e.WebErrorStatus.ToString, TraceEventType.Error)
         End If
