@@ -64,7 +64,7 @@ Public Class ctrHOME_Zone
         ' Returns without action when no zone or room editor is present.
         If Not CtrLeZone1.ctrZona_Locale_Presente Then Exit Sub
 
-        CtrLeZone1.ctrZona_Locale_FlipModificato(False)
+        CtrLeZone1.ctrZona_Locale_FlipModificato(valore)
 
     End Sub
 
