@@ -169,7 +169,9 @@ Public Class ctrHOME_Centrali
     ''' </summary>
     Public Function Registra() As Boolean
         On Error Resume Next
-        If Me.CtrLeZone1.RegistraModifiche Then
+        Dim registrato As Boolean = False
+        registrato = Me.CtrLeZone1.RegistraModifiche
+        If registrato Then
             Dim lock As Boolean = (CtrLeZone1.IdGeneratoreSelezionato > 0)
             lock = True
             CtrLeZone1.VaiInLock(lock, False)
@@ -193,7 +195,10 @@ Public Class ctrHOME_Centrali
 
         ' Both a non-zero generator id and a non-empty centrale GUID are needed. Without them the
         ' action does nothing.
-        If CtrLeZone1.IdGeneratoreSelezionato = 0 Or CtrLeZone1.GUIDCentraleSelezionata = "" Then Exit Sub
+        If CtrLeZone1.IdGeneratoreSelezionato = 0 Or CtrLeZone1.GUIDCentraleSelezionata = "" Then
+            Me.CtrLeZone1.inibisciRefresh = False
+            Exit Sub
+        End If
         Call CtrLeZone1.MostraSelezione()
         ' The centrale's generators are loaded into the manager before it acts on the selected id.
         Call CtrLeZone1.MostraGeneratoriDiCentrale(CtrLeZone1.GUIDCentraleSelezionata)
@@ -215,7 +220,10 @@ Public Class ctrHOME_Centrali
         Me.CtrLeZone1.GetSelezione(blank)
 
 
-        If CtrLeZone1.IdGeneratoreSelezionato = 0 Or CtrLeZone1.GUIDCentraleSelezionata = "" Then Exit Sub
+        If CtrLeZone1.IdGeneratoreSelezionato = 0 Or CtrLeZone1.GUIDCentraleSelezionata = "" Then
+            Me.CtrLeZone1.inibisciRefresh = False
+            Exit Sub
+        End If
         Call CtrLeZone1.MostraSelezione()
         Call CtrLeZone1.MostraGeneratoriDiCentrale(CtrLeZone1.GUIDCentraleSelezionata)
         Call CtrLeZone1.CtrGestioneGeneratori1.Copia(CtrLeZone1.IdGeneratoreSelezionato)
