@@ -233,7 +233,7 @@ Partial Public Class ctrIMPIANTO_AccumuloRisc
                     Return False
                 End If
                 If cmb2014_SIC.SelectedIndex = -1 Then
-                    MsgBox(My.Resources.E_necessario_selezionare_il_si0, 48 + 0, My.Resources.Attenzione)
+                    MsgBox(My.Resources.E_necessario_selezionare_il_si1, 48 + 0, My.Resources.Attenzione)
                     cmb2014_SIC.Focus()
                     Return False
                 End If
