@@ -456,6 +456,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
     Private Sub tubo_add()
         On Error Resume Next
 
+        Dim eraModificato As Boolean = Me.pModificato
         FlipModificato(True)
         ' A primary pipe belongs to the system GUID. A secondary pipe belongs to the zone id as
         ' text; both are tied to the branch GUID.
@@ -471,7 +472,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
             ' Repeating a pipe across zones is offered only for secondary distribution.
             f.PermettiRipetizione = Me.Come = E_COME.E_DISTRIBUZIONE_SECONDARIO_2013
             If f.ShowDialog <> Windows.Forms.DialogResult.OK Then
-                FlipModificato(False)
+                Me.pModificato = eraModificato
                 Exit Sub
             End If
             tubo = f.IlTubo
@@ -487,6 +488,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
     Private Sub tubo_duplica()
         On Error Resume Next
 
+        Dim eraModificato As Boolean = Me.pModificato
         FlipModificato(True)
         Dim rigaCorrente As Integer = Me.GridTubazioniACS.CurrentCell.RowIndex
 
@@ -505,7 +507,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         Using f As New frm_Tubo(ClGlobal.edificio, appo, ClGlobal.prog, ClGlobal.folderTemp, True)
             f.PermettiRipetizione = False
             If f.ShowDialog <> Windows.Forms.DialogResult.OK Then
-                FlipModificato(False)
+                Me.pModificato = eraModificato
                 Exit Sub
             End If
             appo = f.IlTubo
@@ -517,6 +519,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
     Private Sub tubo_modifica()
         On Error Resume Next
 
+        Dim eraModificato As Boolean = Me.pModificato
         FlipModificato(True)
         Dim rigaCorrente As Integer = Me.GridTubazioniACS.CurrentCell.RowIndex
 
@@ -532,7 +535,7 @@ Public Class ctrIMPIANTO_DistribuzioneACS
         Using f As New frm_Tubo(ClGlobal.edificio, appo, ClGlobal.prog, ClGlobal.folderTemp, True)
             f.PermettiRipetizione = False
             If f.ShowDialog <> Windows.Forms.DialogResult.OK Then
-                FlipModificato(False)
+                Me.pModificato = eraModificato
                 Exit Sub
             End If
             appo = f.IlTubo
@@ -905,7 +908,10 @@ Public Class ctrIMPIANTO_DistribuzioneACS
             zr = New Archivi.Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
             zr.Id = idZona
             zr.Recupera_Ramificazioni_2013()
-            guidSI_W = CType(zr.Get_Ramificazione_W_Attiva("STATODIFATTO"), Archivi.cl_Ramificazione).GUID_SI
+            Dim ramAttiva As Archivi.cl_Ramificazione = Nothing
+            ramAttiva = CType(zr.Get_Ramificazione_W_Attiva("STATODIFATTO"), Archivi.cl_Ramificazione)
+            If ramAttiva Is Nothing Then Continue For
+            guidSI_W = ramAttiva.GUID_SI
             If ClGlobal.edificio.SistemiImpiantistici_W.Find(guidSI_W).Distribuzione_E_Analitica Then
                 Dim guidRam As String
                 guidRam = CType(zr.Get_Ramificazione_W_Attiva("STATODIFATTO"), Archivi.cl_Ramificazione).GUID
