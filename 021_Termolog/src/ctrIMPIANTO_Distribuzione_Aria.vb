@@ -176,7 +176,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
     Public Function Registra(Optional ByVal distribu As Boolean = True, _
                       Optional ByVal auxi As Boolean = True) As Boolean
 
-        On Error Resume Next
+        On Error GoTo ErroreRegistra
 
 
         Select Case Come
@@ -228,9 +228,12 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
         FlipModificato(False)
 
-        ' The function returns True whenever it finishes. Errors are skipped by On Error Resume
-        ' Next rather than reported.
+        ' The function returns True only when every step succeeds. Any error jumps to
+        ' ErroreRegistra, which returns False and leaves the modified flag set.
         Return True
+
+ErroreRegistra:
+        Return False
 
     End Function
 
@@ -281,7 +284,7 @@ Public Class ctrIMPIANTO_Distribuzione_Aria
 
     Private Function RegistraAusiliariElettrici()
 
-        On Error Resume Next
+        On Error GoTo 0
 
         ' The child control saves its inputs before its properties are read below.
         CtrIMPIANTO_Distribuzione_FabbEl1.Registra()
