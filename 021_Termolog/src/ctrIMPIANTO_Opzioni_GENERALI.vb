@@ -436,7 +436,7 @@ Public Class ctrIMPIANTO_Opzioni_GENERALI
 
         Me.GridControlFP.RowStyles(20).Font.Bold = True
 
-        For Riga = 21 To 23
+        For Riga = 21 To 22
             For Colonna = 2 To 4
                 Me.GridControlFP.Item(Riga, Colonna).CellValueType = GetType(Double)
                 Me.GridControlFP.Item(Riga, Colonna).Format = "#,##0.000"
