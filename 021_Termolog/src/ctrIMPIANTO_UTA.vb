@@ -408,7 +408,30 @@ Public Class ctrIMPIANTO_UTA
     End Function
 
     Private Function Controllo() As Boolean
+        If chkRecuperoCalore.Checked AndAlso cmbRecuperoCalore_Scelta.SelectedIndex = 1 Then
+            For __iCol As Integer = 2 To 8
+                If Not CellaNumerica(gridRecuperoCalore_Rendimenti, 5, __iCol) Then Return False
+            Next
+        End If
+        If chkVentilatoreRipresa.Checked Then
+            For __iRow As Integer = 1 To 3
+                If Not CellaNumerica(gridVentilatoreRipresa, __iRow, 3) Then Return False
+            Next
+        End If
+        If chkVentilatoreMandata.Checked Then
+            For __iRow As Integer = 1 To 3
+                If Not CellaNumerica(gridVentilatoreMandata, __iRow, 3) Then Return False
+            Next
+        End If
         Return True
+    End Function
+
+    Private Function CellaNumerica(ByVal griglia As Syncfusion.Windows.Forms.Grid.GridControl, ByVal iRow As Integer, ByVal iCol As Integer) As Boolean
+        If IsNumeric(griglia(iRow, iCol).CellValue) Then Return True
+        MsgBox(My.Resources.Valore_non_numerico, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+        griglia.Focus()
+        griglia.CurrentCell.MoveTo(iRow, iCol, Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.ScrollInView)
+        Return False
     End Function
 
     Private Sub initGrid()
