@@ -76,8 +76,8 @@ Public Class ctrIlluminazione
         ' culture.
         txtPotenzaApparecchi_IlluminazioneEsterna.Text = Format(progettoCorrente.Ill_PotenzaApparecchi_IlluminazioneEsterna, "#,##0.0")
         chkEdificioFacciataVetrataADoppiaPelle.Checked = progettoCorrente.Ill_boolEdificioFacciataVetrataADoppiaPelle
-        txtFattoreTrasmissioneLuminosa.Text = Format(progettoCorrente.Ill_FattoreTrasmissioneLuminosa, "#,##0.0")
-        txtFattoreTelaio.Text = Format(progettoCorrente.Ill_FattoreTelaio, "#,##0.0")
+        txtFattoreTrasmissioneLuminosa.Text = Format(progettoCorrente.Ill_FattoreTrasmissioneLuminosa, "#,##0.00")
+        txtFattoreTelaio.Text = Format(progettoCorrente.Ill_FattoreTelaio, "#,##0.00")
         txtK2.Text = Format(progettoCorrente.Ill_K2_Utente, "#,##0.00")
         txtK3.Text = Format(progettoCorrente.Ill_K3_Utente, "#,##0.00")
         txtAnnoInstallazione.Text = progettoCorrente.Ill_AnnoInstallazione

@@ -43,12 +43,12 @@ Public Class frm_Illuminazione
             ' disables the matching panel.
             .chkValutaIlluminazioneEsterna.Checked = progettoCorrente.Ill_boolValutaIlluminazioneEsterna
             .chkPresenzaRiduzioneFlussoLuminoso_IlluminazioneEsterna.Checked = progettoCorrente.Ill_boolPresenzaRiduzioneFlussoLuminoso_IlluminazioneEsterna
-            ' The text is rounded to one decimal and saved back as shown, so 0.46 is stored as 0.5
-            ' after OK even if untouched. K2 and K3 keep two decimals.
+            ' The power is rounded to one decimal and saved back as shown, so 0.46 is stored as 0.5
+            ' after OK even if untouched. The two factors, K2 and K3 keep two decimals.
             .txtPotenzaApparecchi_IlluminazioneEsterna.Text = Format(progettoCorrente.Ill_PotenzaApparecchi_IlluminazioneEsterna, "#,##0.0")
             .chkEdificioFacciataVetrataADoppiaPelle.Checked = progettoCorrente.Ill_boolEdificioFacciataVetrataADoppiaPelle
-            .txtFattoreTrasmissioneLuminosa.Text = Format(progettoCorrente.Ill_FattoreTrasmissioneLuminosa, "#,##0.0")
-            .txtFattoreTelaio.Text = Format(progettoCorrente.Ill_FattoreTelaio, "#,##0.0")
+            .txtFattoreTrasmissioneLuminosa.Text = Format(progettoCorrente.Ill_FattoreTrasmissioneLuminosa, "#,##0.00")
+            .txtFattoreTelaio.Text = Format(progettoCorrente.Ill_FattoreTelaio, "#,##0.00")
             .txtK2.Text = Format(progettoCorrente.Ill_K2_Utente, "#,##0.00")
             .txtK3.Text = Format(progettoCorrente.Ill_K3_Utente, "#,##0.00")
             .txtAnnoInstallazione.Text = progettoCorrente.Ill_AnnoInstallazione
