@@ -684,11 +684,11 @@ Public Class ctrImpianto_Wizard_C_New
                 .writeOnDB(Nothing)
             End With
 
-            ' This loop covers every zone and every active FANCOIL_MANDATA branch, including
-            ' branches made for earlier systems. A later generator overwrites their Fi_des. For
-            ' example, Pn 3.5 gives Fi_des 3500.
+            ' This loop covers every zone, but only the last branch of each, which belongs to the
+            ' system just created. If it is an active FANCOIL_MANDATA branch, its Fi_des is set.
+            ' For example, Pn 3.5 gives Fi_des 3500.
             For Each Zona As clZonaRiscaldata_11300 In ZoneRiscaldate
-                For r As Integer = 0 To Zona.Ramificazioni_C.Count - 1
+                For r As Integer = Zona.Ramificazioni_C.Count - 1 To Zona.Ramificazioni_C.Count - 1
                     If Zona.Ramificazioni_C(r).boolAttiva_2013 Then
                         If Zona.Ramificazioni_C(r).cmbTerminaleErogazione = cl_Ramificazione_C.E_TERMINALE_EROGAZIONE.Bocchette Then
                             Zona.Ramificazioni_C(r).conoscoDato_Fi_des = True
@@ -1170,7 +1170,7 @@ Public Class ctrImpianto_Wizard_C_New
         ' The heading changes only when ducted air is checked; otherwise it keeps its previous
         ' text.
         If chkAria.Checked Then
-            Label9.Text = My.Resources.Riscaldamento & " ad aria canalizzata"
+            Label9.Text = My.Resources.Raffrescamento & " ad aria canalizzata"
             If pIndice = 0 Then
                 If chkIdronico.Checked Then Label9.Text &= " - terminale idronico"
             Else

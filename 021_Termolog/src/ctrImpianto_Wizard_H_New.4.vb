@@ -258,11 +258,11 @@ Partial Public Class ctrImpianto_Wizard_H_New
                         currPn = myGeneratore.Pn
                 End Select
 
-                ' Every heated zone is updated, not only unit nUI. Only branches that are active
-                ' and have a known design power are touched. For example, Pn 24 gives Fi_des
-                ' 24000.
+                ' Every heated zone is updated, but only its last branch, which belongs to the system
+                ' just created, and only if it is active and has a known design power. For example,
+                ' Pn 24 gives Fi_des 24000.
                 For Each UI In ZoneRiscaldate
-                    For k = 0 To UI.Ramificazioni_H.Count - 1
+                    For k = UI.Ramificazioni_H.Count - 1 To UI.Ramificazioni_H.Count - 1
                         If UI.Ramificazioni_H(k).boolAttiva_2013 = True AndAlso UI.Ramificazioni_H(k).conoscoDato_Fi_des = True Then
                             UI.Ramificazioni_H(k).Fi_des = currPn * 1000.0
                         End If
