@@ -196,6 +196,7 @@ Public Class ctrImpianto_Wizard_C_New
             nome_GenC_selezionato_diretto = cmbRaff_Diretto.Text
 
         End If
+        MyFrm.Dispose()
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -221,6 +222,7 @@ Public Class ctrImpianto_Wizard_C_New
             ID_GenC_selezionato_aeraulico = MyFrm.idSelezione
             nome_GenC_selezionato_aeraulico = cmbRaff_Aria.Text
         End If
+        MyFrm.Dispose()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -254,6 +256,7 @@ Public Class ctrImpianto_Wizard_C_New
             nome_GenC_selezionato = cmbRaff_Idronica.Text
 
         End If
+        MyFrm.Dispose()
     End Sub
 
     Private Sub chkRipartisci_CheckedChanged(sender As Object, e As EventArgs) Handles chkRipartisci.CheckedChanged

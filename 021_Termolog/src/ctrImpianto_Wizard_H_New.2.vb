@@ -50,6 +50,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
         ' example during Items.Clear, the lookups fail and each failing statement is skipped, so
         ' the previous values stay.
         On Error Resume Next
+        If Me.cmbRisc_Idronico.SelectedIndex < 0 Then Exit Sub
 
         ID_GenH_selezionato_idronico = lista_ID_genH_idronico(Me.cmbRisc_Idronico.SelectedIndex)
         nome_GenH_selezionato_idronico = cmbRisc_Idronico.Text
@@ -256,6 +257,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             End Select
 
         End If
+        nuovafrm.Dispose()
 
     End Sub
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
@@ -301,6 +303,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             End Select
 
         End If
+        nuovafrm.Dispose()
 
     End Sub
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles btnSelGenDir.Click
@@ -351,6 +354,7 @@ Partial Public Class ctrImpianto_Wizard_H_New
             End Select
 
         End If
+        nuovafrm.Dispose()
 
     End Sub
 
