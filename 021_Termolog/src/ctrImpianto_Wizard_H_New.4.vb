@@ -103,6 +103,8 @@ Partial Public Class ctrImpianto_Wizard_H_New
 
                         myGeneratore_DB.NomeGeneratore = myGeneratore.NomeGeneratore
                     Case 2
+                        nGeneratore = nGeneratore - 1
+                        Exit Sub
 
                     Case 3
                         Dim myGeneratore As New clGeneratore_Biomassa(ClGlobal.folderTemp, nGeneratore_CentraleTermica, myServizio)
@@ -237,6 +239,8 @@ Partial Public Class ctrImpianto_Wizard_H_New
                             guidRevDir.Add(nUI, myGeneratore_DB.GUIDPDCReversibile)
                         End If
                     Case 2
+                        nGeneratore = nGeneratore - 1
+                        Exit Sub
 
                     Case 3
                         Dim myGeneratore As New clGeneratore_Biomassa(ClGlobal.folderTemp, nGeneratore_CentraleTermica, myServizio)
