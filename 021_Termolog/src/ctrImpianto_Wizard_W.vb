@@ -165,13 +165,14 @@ Public Class ctrImpianto_Wizard_W
             smartDB_GEN.RetrieveFromId(Programma.Nome_db, _frm.idSelezione)
             cmbACS.Items.Add(smartDB_GEN.Marca & " " & smartDB_GEN.Nome)
             ' Setting SelectedIndex runs cmbACS_SelectedIndexChanged before lista_ID_genW grows,
-            ' so the handler cannot find the new index; the ID and name are assigned explicitly
-            ' below.
+            ' so the handler cannot find the new index; the ID, name and type are assigned
+            ' explicitly below.
             cmbACS.SelectedIndex = cmbACS.Items.Count - 1
             ID_GenW_selezionato = _frm.idSelezione
             nome_GenW_selezionato = cmbACS.Text
             lista_ID_genW.Add(ID_GenW_selezionato)
             lista_tipo_GENW_idronico.Add(smartDB_GEN.SistemaGenerazione)
+            Tipo_GENW_selezionato_idronico = CInt(smartDB_GEN.SistemaGenerazione)
 
             smartDB_GEN = Nothing
         End If
