@@ -162,12 +162,13 @@ Public Class ctrImpianto_Wizard_W_New
             g.RetrieveFromId(Strumenti.Programma.Nome_db, frmg.idSelezione)
             cmbACS.Items.Add(g.Marca & " " & g.Nome)
             ' This fires cmbACS_SelectedIndexChanged before the lists have grown, so that
-            ' handler's lookup fails. The ID and name are therefore assigned directly below.
+            ' handler's lookup fails. The ID, name and type are therefore assigned directly below.
             cmbACS.SelectedIndex = cmbACS.Items.Count - 1
             ID_GenW_selezionato = frmg.idSelezione
             nome_GenW_selezionato = cmbACS.Text
             lista_ID_genW.Add(ID_GenW_selezionato)
             lista_tipo_GENW_idronico.Add(g.SistemaGenerazione)
+            Tipo_GENW_selezionato_idronico = CInt(g.SistemaGenerazione)
             g = Nothing
         End If
 
