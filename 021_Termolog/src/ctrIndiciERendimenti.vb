@@ -478,6 +478,7 @@ Public Class ctrIndiciERendimenti
                     ' Five rows per block: group label, category, description, an optional
                     ' "Correggi..." button, and a spacer whose Tag carries e.Dove.
                     griglia.RowCount += 5
+                    Dim inizioBlocco As Integer = indxrow
                     Dim descrizioneRaggruppamento As String = ""
                     descrizioneRaggruppamento = My.Resources.Intero_edificio
                     Dim dove As String = e.Descrizione.Replace("<cite>", "")
@@ -524,8 +525,8 @@ Public Class ctrIndiciERendimenti
                         griglia(indxrow, 2).Themed = True
                     End If
 
-                    ' Skips to the row that takes the e.Dove tag. Borders below are placed
-                    ' relative to this final index.
+                    ' Skips to the row that takes the e.Dove tag. Borders below, except those of the
+                    ' first row of the block, are placed relative to this final index.
                     indxrow += 2
                     Dim parametri As String = e.Dove.Trim
 
@@ -544,7 +545,9 @@ Public Class ctrIndiciERendimenti
                     End If
 
                     griglia(indxrow - 1, 2).Borders.Top = b
-                    griglia(indxrow - 4, 2).Borders.Top = b
+                    griglia(inizioBlocco, 2).Borders.Top = b
+                    griglia(inizioBlocco, 2).Borders.Left = b
+                    griglia(inizioBlocco, 2).Borders.Right = b
                     griglia(indxrow - 4, 2).Borders.Left = b
                     griglia(indxrow - 3, 2).Borders.Left = b
                     griglia(indxrow - 2, 2).Borders.Left = b
@@ -554,9 +557,8 @@ Public Class ctrIndiciERendimenti
 
 
                 Next
-                ' The result becomes False only when there are two or more entries and all are
-                ' CENED warnings. A single CENED warning alone still returns True.
-                If ContaWarningCENED > 1 AndAlso ContaWarningCENED = errori.Count Then
+                ' The result becomes False only when all entries are CENED warnings.
+                If ContaWarningCENED > 0 AndAlso ContaWarningCENED = errori.Count Then
                     anSomeErrors = False
                 End If
 

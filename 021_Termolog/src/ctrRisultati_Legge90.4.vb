@@ -378,15 +378,15 @@ Partial Public Class ctrRisultati_Legge90
                 griglia.Tag = "A"
             End If
 
-            ris = True
-
             For Each errore As clErrore In gpc
-                ' WarningCENED entries get no rows and do not set gravi or avvert. ris is still
-                ' True whenever HaErrori is true, even if every entry is skipped.
+                ' WarningCENED entries get no rows and do not set gravi or avvert. ris becomes
+                ' True only when an entry is listed.
                 If errore.WarningCENED Then Continue For
+                ris = True
                 ' Each listed error grows the grid by five rows: summary, category, description,
                 ' optional correction button and the "Dove" row.
                 griglia.RowCount += 5
+                Dim inizioBlocco As Integer = r
 
                 Dim descrSint As String = ""
                 descrSint = My.Resources.Intero_edificio
@@ -467,7 +467,9 @@ Partial Public Class ctrRisultati_Legge90
 
                 griglia(r - 1, 2).Borders.Top = Strumenti.Griglia.bordoGrigio
 
-                griglia(r - 4, 2).Borders.Top = Strumenti.Griglia.bordoGrigio
+                griglia(inizioBlocco, 2).Borders.Top = Strumenti.Griglia.bordoGrigio
+                griglia(inizioBlocco, 2).Borders.Left = Strumenti.Griglia.bordoGrigio
+                griglia(inizioBlocco, 2).Borders.Right = Strumenti.Griglia.bordoGrigio
                 griglia(r - 4, 2).Borders.Left = Strumenti.Griglia.bordoGrigio
                 griglia(r - 3, 2).Borders.Left = Strumenti.Griglia.bordoGrigio
                 griglia(r - 2, 2).Borders.Left = Strumenti.Griglia.bordoGrigio
