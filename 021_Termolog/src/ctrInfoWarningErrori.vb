@@ -35,10 +35,15 @@ Public Class ctrInfoWarningErrori
         ' The header's text markup turns each ": " into a line break, so "A: B" shows A above B.
         Me.LabelItem1.Text = My.Resources.ELENCO_DEI_PROBLEMI_RISCONTRAT.Replace(": ", "<br/>")
         ' Old rows are removed first, otherwise a reload would add them again.
+        For i As Integer = Me.Panel1.Controls.Count - 1 To 0 Step -1
+            Me.Panel1.Controls(i).Dispose()
+        Next
         Me.Panel1.Controls.Clear()
 
         Dim xmlGestionePanelli As New Strumenti.clGestioneProblematicheCalcolo
+        Err.Clear()
         xmlGestionePanelli.CaricaDaXML(Archivi.ClGlobal.folderTemp, guid, scenario)
+        If Err.Number <> 0 Then CiSonoErrori = True
         If xmlGestionePanelli.HaErrori Then
 
             Dim testo As String = String.Empty
