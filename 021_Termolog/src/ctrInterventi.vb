@@ -141,6 +141,8 @@ Public Class ctrInterventi
             Interventi.Add(frm.Intervento)
         End If
 
+        frm.Dispose()
+
         Mostra()
 
         ' Mostra clears the flag, so it is set again after the redraw, or the host would not see
@@ -150,6 +152,8 @@ Public Class ctrInterventi
     End Sub
 
     Private Sub Modifica()
+
+        If ListViewEx1.SelectedItems.Count = 0 Then Exit Sub
 
         pModificato = True
 
@@ -161,6 +165,8 @@ Public Class ctrInterventi
 
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
         End If
+
+        frm.Dispose()
 
 
         Mostra()
@@ -208,6 +214,8 @@ Public Class ctrInterventi
 
 
         On Error Resume Next
+
+        If ListViewEx1.SelectedItems.Count = 0 Then Exit Sub
 
         pModificato = True
 
