@@ -111,6 +111,7 @@ Partial Public Class ctrConfrontaIntervento
                 pPasso = E_PASSO.AGGIUNTA_VALVOLE
                 pfileValvoleRegolazione = pSostituzione.fileValvoleRegolazione
                 creaControlloValvole()
+                ctrIntervento_Valvole1.Sostituzione = pSostituzione
                 PanelValvole.Visible = True
 
             Case e_TipoIntervento.ventilazione_meccanica_controllata

@@ -68,7 +68,11 @@ Public Class ctrIntervento_Valvole
             .cmbTipoRegolazione = cmbTipoRegolazione.SelectedIndex + 1
             .cmbCaratteristicheRegolazione = cmbCaratteristicheRegolazione.SelectedIndex
         End With
+        Err.Clear()
         obj.Salva(Sostituzione.fileValvoleRegolazione)
+        If Err.Number <> 0 Then
+            MsgBox("Impossibile salvare le impostazioni delle valvole di regolazione: " & Err.Description, MsgBoxStyle.Exclamation)
+        End If
         obj = Nothing
 
     End Sub
