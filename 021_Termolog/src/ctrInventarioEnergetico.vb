@@ -108,11 +108,11 @@ Public Class ctrInventarioEnergetico
 
         Dim MAXWIDTH As Single = ChartComb1.Width
         ' The cost chart spans the charts of the visible fuels. The count i includes every entry,
-        ' so four or more fuels match no case and keep only the first chart's width.
+        ' so four or more fuels span the three visible charts.
         Select Case i
             Case 2
                 MAXWIDTH += ChartComb2.Width
-            Case 3
+            Case Is >= 3
                 MAXWIDTH += ChartComb2.Width + ChartComb3.Width
         End Select
 
