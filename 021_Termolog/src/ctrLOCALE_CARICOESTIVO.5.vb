@@ -319,7 +319,7 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
         ' Answering No leaves both the list and the modified flag untouched.
         If MsgBox(My.Resources.Si_desidera_eliminare_il_macch, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "TERMOLOG") = MsgBoxResult.No Then Exit Sub
         pModificato = True
-        GridListaMacchinari.EndUpdate()
+        GridListaMacchinari.BeginUpdate()
         Dim rec As Integer = GridListaMacchinari.CurrentCell.RowIndex
         GridListaMacchinari.Rows.RemoveRange(rec, rec)
         If GridListaMacchinari.RowCount > 0 Then
@@ -334,7 +334,7 @@ Partial Public Class ctrLOCALE_CARICOESTIVO
         On Error Resume Next
         If MsgBox(My.Resources.Si_desidera_eliminare_la_tipol, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "TERMOLOG") = MsgBoxResult.No Then Exit Sub
         pModificato = True
-        GridListaIlluminazione.EndUpdate()
+        GridListaIlluminazione.BeginUpdate()
         Dim rec As Integer = GridListaIlluminazione.CurrentCell.RowIndex
         GridListaIlluminazione.Rows.RemoveRange(rec, rec)
         If GridListaIlluminazione.RowCount > 0 Then

@@ -525,7 +525,7 @@ Partial Public Class ctrZONA_2013
         ' pModificato is already set, so answering No still leaves the data marked as modified.
         If MsgBox(My.Resources.Si_desidera_eliminare_la_tipol, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "TERMOLOG") = MsgBoxResult.No Then Exit Sub
 
-        GridUmDeum.EndUpdate()
+        GridUmDeum.BeginUpdate()
         N_Rosso = GridUmDeum.CurrentCell.RowIndex
         ' From and to are the same index, so exactly the current row is removed. Afterwards the
         ' same index points at the row that followed it.
