@@ -279,9 +279,8 @@ Public Class ctrLOCALE_CARICOINVERNALE
         For riga = 0 To 5 'n° massimo di ambienti confinanti gestiti
             lIdZNR = 0
             lIdZNR = IlLocale.Id_AmbienteConfinante(riga)
-            ' An id of 0 marks the end of the list, so slots after the first empty one are never
-            ' shown.
-            If lIdZNR = 0 Then Exit For
+            ' An id of 0 marks an empty slot, which is skipped; later slots are still shown.
+            If lIdZNR = 0 Then Continue For
             Dim NomeAmbienteConfinante As String = Da_IDZNR_A_NomeZNR(lIdZNR)
             ' An id with no matching unheated zone leaves its row blank, and the loop goes on to
             ' the next slot.
