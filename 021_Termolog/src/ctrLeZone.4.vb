@@ -154,7 +154,7 @@ Partial Public Class ctrLeZone
                 If bEdifRes = False Then
                     If prog.EdificioNonDotatoDiImpianto_ILL_2013 = False Then percorsoZonaRiscaldata &= IIf(ZoneClimatizzate.illuminazioneZona = True, "{0}L*", "{0}L")
 
-                    If bEdifRes = True AndAlso prog.EdificioNonDotatoDiImpianto_TRA_2013 = False Then percorsoZonaRiscaldata &= "{0}T"
+                    If prog.EdificioNonDotatoDiImpianto_TRA_2013 = False Then percorsoZonaRiscaldata &= "{0}T"
                 End If
                 percorsoZonaRiscaldata &= "]"
                 percorsoZonaRiscaldata = String.Format(percorsoZonaRiscaldata, "·")
