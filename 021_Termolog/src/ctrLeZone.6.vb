@@ -248,10 +248,18 @@ Partial Public Class ctrLeZone
                 myGriglia(nrig, 7).CellValue = myuiloop.Piano
                 myGriglia(nrig, 8).CellValue = myuiloop.Dati_Aggiuntivi.Interno
                 myGriglia(nrig, 9).CellValue = myuiloop.Dati_Aggiuntivi.Scala
+                myGriglia(nrig, 15).CellValue = myuiloop.Dati_Aggiuntivi.Foglio
+                myGriglia(nrig, 16).CellValue = myuiloop.Dati_Aggiuntivi.Particella
+                myGriglia(nrig, 17).CellValue = myuiloop.Dati_Aggiuntivi.Subalterno
+                myGriglia(nrig, 18).CellValue = myuiloop.Dati_Aggiuntivi.SezAmministrativa
+                myGriglia(nrig, 19).CellValue = myuiloop.Dati_Aggiuntivi.SezUrbana
+                myGriglia(nrig, 20).CellValue = clDati.CategoriaCatastaleDaIndex_SoloCodice(myuiloop.Dati_Aggiuntivi.CategoriaCatastale)
+                myGriglia(nrig, 21).CellValue = myuiloop.Dati_Aggiuntivi.NPiani
 
 
                 ' Only zones linked to this unit through GUIDUI_ZR contribute rooms. A unit with
                 ' no such zone or no rooms still takes one row with its own data.
+                Dim primoLocale As Boolean = True
                 For i = 1 To prog.IstanzaProprieta.gb_numZone
 
                     If prog.IstanzaProprieta.gb_Zone(i).GUIDUI_ZR <> myuiloop.GUID Then
@@ -259,6 +267,12 @@ Partial Public Class ctrLeZone
                     End If
 
                     For k As Integer = 1 To prog.IstanzaProprieta.gb_Zone(i).numLoc
+
+                        If k = 1 AndAlso Not primoLocale Then
+                            nrig += 1
+                            myGriglia.RowCount += 1
+                        End If
+                        primoLocale = False
 
                         myGriglia(nrig, 10).CellValue = prog.IstanzaProprieta.gb_Zone(i).Locali_Nomi(k)
                         myGriglia(nrig, 11).CellValue = prog.IstanzaProprieta.gb_Zone(i).Locali_Sutile(k).ToString("0.00")
@@ -318,8 +332,8 @@ Partial Public Class ctrLeZone
         ' Leaves two empty rows between the data and the legend.
         nrig = nrig + 3
 
-        ' Adds enough rows for the legend title and its 21 column descriptions that follow.
-        myGriglia.RowCount += nrig + 25
+        ' Sets enough rows for the legend title and its 21 column descriptions that follow.
+        myGriglia.RowCount = nrig + 25
         myGriglia(nrig, 1).Text = My.Resources.Legenda_delle_colonne
         nrig += 1
         myGriglia(nrig, 1).Text = My.Resources.EDIFICIO0
@@ -402,6 +416,7 @@ Partial Public Class ctrLeZone
         ' The file is named after the last project file and written to the projects folder.
         Dim percorso As String = Path.Combine(Folder_Progetti(), My.Settings.NomeUltimoFile & ".xls")
         EsportaXLS(myGriglia, percorso, folderTemp, False, True)
+        myGriglia.Dispose()
 
 
     End Sub
