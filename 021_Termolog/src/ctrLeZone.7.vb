@@ -45,7 +45,10 @@ Partial Public Class ctrLeZone
         End If
 
 
-        If nomeFile = "" OrElse Not System.IO.File.Exists(nomeFile) Then Return
+        If nomeFile = "" OrElse Not System.IO.File.Exists(nomeFile) Then
+            griglia.Dispose()
+            Return
+        End If
 
 
         Dim fs As New frmStatus
@@ -77,7 +80,7 @@ Partial Public Class ctrLeZone
                 ' Loop through all fields in the file.
                 While Not MyReader.EndOfData
                     currentRow = MyReader.ReadFields()
-                    griglia.ColCount = currentRow.Length
+                    If currentRow.Length > griglia.ColCount Then griglia.ColCount = currentRow.Length
                     griglia.RowCount += 1
 
                     For i = 1 To currentRow.Length
@@ -211,17 +214,21 @@ Partial Public Class ctrLeZone
                 NuovaUid.Edificio = UnitaImmobiliari_edificiOK(griglia(k1, 1).Text)
                 unitaimmobiliriDAaggiungere.Add(griglia(k1, 2).Text, NuovaUid.GUID)
                 Archivi.ClGlobal.edificio.UnitàImmobiliari.Add(NuovaUid)
+            Else
+                NuovaUid = Archivi.ClGlobal.edificio.UnitàImmobiliari.Find(unitaimmobiliriDAaggiungere(griglia(k1, 2).Text))
             End If
 
             If griglia(k1, 2).Text <> "" Then
                 ' The zone is created once per unit, on its first row, and takes the totals from
-                ' the first pass. tZ keeps its id for the rows that follow.
+                ' the first pass. i_zone keeps its id for the rows that follow.
                 If Not i_zone.ContainsKey(griglia(k1, 2).Text) Then
 
                     'calcola altezza media, zuvn medio,  devi anche calcolare la zone
                     netta = DENETTOTOTSOMMA(griglia(k1, 2).Text)
                     su = LOKDENETTOTOTSOMMA(griglia(k1, 2).Text)
+                    zuvn = 0
                     zuvn = ZUVNMEDIO(griglia(k1, 2).Text)
+                    zuvn2 = 0
                     zuvn2 = LOKZUVNMEDIO(griglia(k1, 2).Text)
                     ' Zone volume is total area times average. With the example above, 30 * 2.8 =
                     ' 84, which equals the weighted sum.
@@ -235,20 +242,22 @@ Partial Public Class ctrLeZone
                     i_zone.Add(griglia(k1, 2).Text, tZ)
 
                 End If
+                tZ = i_zone(griglia(k1, 2).Text)
 
             End If
 
 
             ' These lines re-read the room's own values from columns 11 and 12, replacing the unit
             ' totals used for the zone.
+            netta = 0
             netta = griglia(k1, 11).Text
 
+            zuvn = 0
             zuvn = griglia(k1, 12).Text
 
             voluN = netta * zuvn
             ' Each room goes to the zone in tZ, and the data below goes to the unit in NuovaUid.
-            ' Both are the ones created most recently, so all rows of a unit must be consecutive
-            ' in the file.
+            ' Both are the ones of the row's unit.
             TERMOLOG.Archivi.Edificio.clCollezione_ZoneRiscaldate.CreaLocale(tZ, griglia(k1, 10).Text, netta, voluN, zuvn)
 
             ' These fields are rewritten on every row of the unit, so the values on its last row
@@ -311,6 +320,7 @@ Partial Public Class ctrLeZone
 
 
         fs.Dispose()
+        griglia.Dispose()
         Dim sb As New Text.StringBuilder
         sb.AppendLine(My.Resources.Resources.Risultato_dell_importazione)
         sb.AppendLine()
