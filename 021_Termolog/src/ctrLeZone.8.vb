@@ -43,8 +43,9 @@ Partial Public Class ctrLeZone
                     Dim id As Object = prog.IstanzaProprieta.gb_Zone(Math.Abs(idUI)).id
 
                     Dim element As New Archivi.Edificio.clZonaRiscaldata_11300(prog, folderTemp)
+                    Err.Clear()
                     element.readFromDB(Nothing, id, True, False)
-                    ListaZoneCopiate.Add(element)
+                    If Err.Number = 0 Then ListaZoneCopiate.Add(element)
                 Next
 
             Case E_COSA_HO_SELEZIONATO.EDIFICIO
@@ -61,8 +62,9 @@ Partial Public Class ctrLeZone
                         Dim id As Object = prog.IstanzaProprieta.gb_Zone(Math.Abs(idUI)).id
 
                         Dim element As New Archivi.Edificio.clZonaRiscaldata_11300(prog, folderTemp)
+                        Err.Clear()
                         element.readFromDB(Nothing, id, True, False)
-                        ListaZoneCopiate.Add(element)
+                        If Err.Number = 0 Then ListaZoneCopiate.Add(element)
                     Next j
                 Next i
 
@@ -73,19 +75,22 @@ Partial Public Class ctrLeZone
                     Dim id As Object = prog.IstanzaProprieta.gb_Zone(Math.Abs(idUI)).id
 
                     Dim element As New Archivi.Edificio.clZonaRiscaldata_11300(prog, folderTemp)
+                    Err.Clear()
                     element.readFromDB(Nothing, id, True, False)
-                    ListaZoneCopiate.Add(element)
+                    If Err.Number = 0 Then ListaZoneCopiate.Add(element)
                 Next
 
             Case E_COSA_HO_SELEZIONATO.singolaZR
                 Dim element As New Archivi.Edificio.clZonaRiscaldata_11300(prog, folderTemp)
+                Err.Clear()
                 element.readFromDB(Nothing, Id_ElementoSelezionato, True, False)
-                ListaZoneCopiate.Add(element)
+                If Err.Number = 0 Then ListaZoneCopiate.Add(element)
 
             Case E_COSA_HO_SELEZIONATO.singolaZNR
                 Dim element As New Archivi.Edificio.clZonaConfinante(prog, folderTemp)
+                Err.Clear()
                 element.readFromDB(Nothing, Id_ElementoSelezionato, False, False)
-                ListaZoneNonCopiate.Add(element)
+                If Err.Number = 0 Then ListaZoneNonCopiate.Add(element)
 
             Case E_COSA_HO_SELEZIONATO.collZNR_ZoneNon, E_COSA_HO_SELEZIONATO.collZNR_Serre, E_COSA_HO_SELEZIONATO.collZNR_EdConf
                 For i = 0 To AdvTree1.SelectedNode.Nodes.Count - 1
@@ -94,8 +99,9 @@ Partial Public Class ctrLeZone
                     Dim id As Object = prog.IstanzaProprieta.gb_ZoneNon(Math.Abs(idZonaNR)).id
 
                     Dim element As New Archivi.Edificio.clZonaConfinante(prog, folderTemp)
+                    Err.Clear()
                     element.readFromDB(Nothing, id, False, False)
-                    ListaZoneNonCopiate.Add(element)
+                    If Err.Number = 0 Then ListaZoneNonCopiate.Add(element)
                 Next
 
             Case Else
@@ -124,8 +130,8 @@ Partial Public Class ctrLeZone
         'zNR
         dizionarionomiZNR = New Dictionary(Of String, String)
         For i = 1 To prog.IstanzaProprieta.gb_numZoneNon
-            If Not dizionarionomiZR.ContainsKey(prog.IstanzaProprieta.gb_ZoneNon(i).Nome) Then
-                dizionarionomiZR.Add(prog.IstanzaProprieta.gb_ZoneNon(i).Nome, prog.IstanzaProprieta.gb_ZoneNon(i).Nome)
+            If Not dizionarionomiZNR.ContainsKey(prog.IstanzaProprieta.gb_ZoneNon(i).Nome) Then
+                dizionarionomiZNR.Add(prog.IstanzaProprieta.gb_ZoneNon(i).Nome, prog.IstanzaProprieta.gb_ZoneNon(i).Nome)
             End If
         Next
 
