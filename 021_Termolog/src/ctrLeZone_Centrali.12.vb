@@ -11,27 +11,34 @@ Partial Public Class ctrLeZone_Centrali
 
 
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        ' Any failure while loading or clearing is skipped silently, leaving pGeneratori as far as
-        ' it got.
+        ' Any failure while loading or clearing is skipped silently. The list is built apart, from
+        ' the search text and favourites flag read on the UI thread (the argument), and handed over
+        ' when the load is done.
         On Error Resume Next
-        pGeneratori = New Archivi.Elementi.clCollezioneGeneratori
-        pGeneratori.retrieveFromDBFast(Programma.Nome_db, txtCercaGenerale.Text, Archivi.Elementi.clCollezioneGeneratori.E_SORT.DATA_MODIFICA, chkPreferiti.Checked)
+        Dim generatori As New Archivi.Elementi.clCollezioneGeneratori
+        generatori.retrieveFromDBFast(Programma.Nome_db, e.Argument(0), Archivi.Elementi.clCollezioneGeneratori.E_SORT.DATA_MODIFICA, e.Argument(1))
 
 
         ' After this pass every generator loaded here has empty PompaCalore, GUID, Codice and
         ' Programma and no Dati0, Dati30 or DatiACS, so code reading pGeneratori cannot rely on
         ' those fields. The reloads in the favourites and search handlers do not clear them, so
         ' their content depends on which path filled the collection last.
-        pGeneratori.ForEach(Sub(p) p.PompaCalore = "")
-        pGeneratori.ForEach(Sub(p) p.GUID = "")
-        pGeneratori.ForEach(Sub(p) p.Codice = "")
-        pGeneratori.ForEach(Sub(p) p.Programma = "")
+        generatori.ForEach(Sub(p) p.PompaCalore = "")
+        generatori.ForEach(Sub(p) p.GUID = "")
+        generatori.ForEach(Sub(p) p.Codice = "")
+        generatori.ForEach(Sub(p) p.Programma = "")
 
 
-        pGeneratori.ForEach(Sub(p) p.Dati0 = Nothing)
-        pGeneratori.ForEach(Sub(p) p.Dati30 = Nothing)
-        pGeneratori.ForEach(Sub(p) p.DatiACS = Nothing)
+        generatori.ForEach(Sub(p) p.Dati0 = Nothing)
+        generatori.ForEach(Sub(p) p.Dati30 = Nothing)
+        generatori.ForEach(Sub(p) p.DatiACS = Nothing)
+        e.Result = generatori
 
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ' A list that the favourites or search handlers loaded meanwhile is newer, and stays.
+        If pGeneratori Is Nothing Then pGeneratori = e.Result
     End Sub
 
     Private Sub chkPreferiti_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreferiti.CheckedChanged
@@ -204,7 +211,7 @@ Partial Public Class ctrLeZone_Centrali
 
         If AdvTree1.SelectedNode.Name.StartsWith("X") Then
             'siamo sullo stabile, prendiamo il primo nodo! (CENTRALE)
-            myNodoCentrale = myNodoCentrale.Nodes(0)
+            myNodoCentrale = If(myNodoCentrale.Nodes.Count > 0, myNodoCentrale.Nodes(0), Nothing)
 
             If myNodoCentrale Is Nothing Then
                 'non esiste centrale

@@ -71,7 +71,7 @@ Partial Public Class ctrLeZone_Centrali
 
         ' The worker starts from the constructor, before init has set pEdificio, ProgettoCorrente
         ' or folderTemp, so those are still unset while it starts.
-        BackgroundWorker1.RunWorkerAsync()
+        BackgroundWorker1.RunWorkerAsync(New Object() {txtCercaGenerale.Text, chkPreferiti.Checked})
 
         Me.BackColor = Color.FromArgb((CType((240), Byte)), (CType((240), Byte)), (CType((240), Byte)))
 
