@@ -361,7 +361,7 @@ Partial Public Class ctrLeZone_Centrali
                 'pIdSelezionato è sicuramente riferito all'elenco degli attivi
 
                 Dim File As String = pEdificio.Get_SolariTermici_Attivi("STATODIFATTO")(pIdSelezionato).nomeFileSlrX(folderTemp)
-                If IO.File.Exists(File) Then
+                If IO.File.Exists(File) AndAlso Not pEdificio.Get_SolariTermici_Attivi("STATODIFATTO")(pIdSelezionato).Grafico Then
                     IO.File.Delete(File)
                 End If
 
@@ -407,7 +407,7 @@ Partial Public Class ctrLeZone_Centrali
 
                 'pIdSelezionato è sicuramente riferito all'elenco degli attivi
                 Dim File As String = pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Item(pIdSelezionato).nomeFileSlrY(folderTemp)
-                If IO.File.Exists(File) Then
+                If IO.File.Exists(File) AndAlso Not pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Item(pIdSelezionato).Grafico Then
                     IO.File.Delete(File)
                 End If
                 Dim GUID = pEdificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False).Item(pIdSelezionato).GUID
