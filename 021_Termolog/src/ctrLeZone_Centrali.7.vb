@@ -472,7 +472,7 @@ Partial Public Class ctrLeZone_Centrali
                         Continue For
                     End If
 
-                    Dim CalName As String = "C|" & pEdificio.CentraliTermiche.Item(i).GUID
+                    Dim CalName As String = "C|" & centraliAttive.Item(i).GUID
                     Dim node As DevComponents.AdvTree.Node = AdvTree1.FindNodeByName(CalName)
                     If Not node Is Nothing Then
                         node.Tag = i
@@ -570,10 +570,16 @@ Partial Public Class ctrLeZone_Centrali
 
                     SpegniTutto()
 
-                    ' pIdSelezionato indexes the active centrals list, also when a tank is
-                    ' selected.
+                    ' pIdSelezionato indexes the active centrals list, or the active tanks list
+                    ' when a tank is selected, in which case the tank's central is used.
+                    Dim guidCentraleSel As String
+                    If sel = E_COSA_HO_SELEZIONATO.ACCUMULO Then
+                        guidCentraleSel = pEdificio.Get_Accumuli_Attivi("STATODIFATTO").Item(pIdSelezionato).GUIDCentrale
+                    Else
+                        guidCentraleSel = pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Item(pIdSelezionato).GUID
+                    End If
                     CtrGestioneGeneratori1.New_Load(False _
-                                    , pEdificio.Get_CentraliTermiche_Attive(ProgettoCorrente, "STATODIFATTO", "STATODIFATTO", "STATODIFATTO", Nothing).Item(pIdSelezionato).GUID _
+                                    , guidCentraleSel _
                                     , "STATODIFATTO" _
                                     , "STATODIFATTO" _
                                     , "" _
