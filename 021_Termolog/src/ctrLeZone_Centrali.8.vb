@@ -102,6 +102,7 @@ Partial Public Class ctrLeZone_Centrali
         If Not (ctrSolareTermico1 Is Nothing) Then ctrSolareTermico1.Visible = False
         If Not (ctrBolletta Is Nothing) Then ctrBolletta.Visible = False
 
+        If Not (CtrGEN_Biomassa1 Is Nothing) Then CtrGEN_Biomassa1.Visible = False
         If Not (CtrGEN_Cogeneratori1 Is Nothing) Then CtrGEN_Cogeneratori1.Visible = False
         If Not (CtrGEN_Combustione1 Is Nothing) Then CtrGEN_Combustione1.Visible = False
         If Not (CtrGEN_Elettrico1 Is Nothing) Then CtrGEN_Elettrico1.Visible = False
