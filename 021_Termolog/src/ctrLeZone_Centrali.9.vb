@@ -12,7 +12,7 @@ Partial Public Class ctrLeZone_Centrali
     ''' <summary>
     ''' Saves the generator being edited, or the one just created, and syncs its name to the
     ''' database. Because of On Error Resume Next a failing statement is skipped rather than raised,
-    ''' and the method then goes on to the next one.
+    ''' and the method then goes on to the next one. A generator not found returns False.
     ''' </summary>
     Public Overloads Function GeneratoreRegistra(id As Int32) As Boolean
         On Error Resume Next
@@ -40,6 +40,7 @@ Partial Public Class ctrLeZone_Centrali
         Else
             GeneratoreModifica = g.FindById(id)
         End If
+        If GeneratoreModifica Is Nothing Then Return False
 
         GenPrimID = GeneratoreModifica.GUID_XML
         Dim NomeGeneratoreStr As String = String.Empty
