@@ -71,6 +71,10 @@ Partial Public Class ctrLeZone_Servizio_C
 
                 End If
             Next
+
+            chkSIAttivo.Tag = "A"
+            chkSIAttivo.Checked = Attiva_C
+            chkSIAttivo.Tag = ""
         End If
 
         PanelSI.Visible = False
