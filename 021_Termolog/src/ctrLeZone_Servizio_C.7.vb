@@ -385,7 +385,11 @@ Partial Public Class ctrLeZone_Servizio_C
                     zona.readFromDB(Nothing, kvp.Key, True, False)
                     ' prima picks which branch of the target zone receives the section: True gives
                     ' the first branch, False the second.
-                    CtrZONA_Emissione1.Registra(zona, GetRam_di_SI_C_corrente(kvp.Value(j), zona, prima, False), cosa)
+                    If prima Then
+                        CtrZONA_Emissione1.Registra(zona, GetRam_di_SI_C_corrente(kvp.Value(j), zona, prima, False), cosa)
+                    Else
+                        CtrZONA_Emissione2.Registra(zona, GetRam_di_SI_C_corrente(kvp.Value(j), zona, prima, False), cosa)
+                    End If
                     Registra_Zona(zona)
                 Next
             Next
@@ -419,7 +423,11 @@ Partial Public Class ctrLeZone_Servizio_C
                     zona.readFromDB(Nothing, kvp.Key, True, False)
                     ' prima picks which branch of each target zone receives the regulation
                     ' settings.
-                    CtrZONA_Regolazione1.Registra(GetRam_di_SI_C_corrente(kvp.Value(j), zona, prima, False))
+                    If prima Then
+                        CtrZONA_Regolazione1.Registra(GetRam_di_SI_C_corrente(kvp.Value(j), zona, prima, False))
+                    Else
+                        CtrZONA_Regolazione2.Registra(GetRam_di_SI_C_corrente(kvp.Value(j), zona, prima, False))
+                    End If
                     Registra_Zona(zona)
                 Next
             Next
@@ -475,9 +483,9 @@ Partial Public Class ctrLeZone_Servizio_C
                                 If Not frm.Analitico Then
 
                                     sidelegatoErede.cmbImpianto = si_origine.cmbImpianto
-                                    sidelegatoErede.cmbTipoDistribuzione_C = si_origine.cmbImpianto
-                                    sidelegatoErede.cmbIsolamentoDistribuzione = si_origine.cmbImpianto
-                                    sidelegatoErede.cmbAltezzaEdificio = si_origine.cmbImpianto
+                                    sidelegatoErede.cmbTipoDistribuzione_C = si_origine.cmbTipoDistribuzione_C
+                                    sidelegatoErede.cmbIsolamentoDistribuzione = si_origine.cmbIsolamentoDistribuzione
+                                    sidelegatoErede.cmbAltezzaEdificio = si_origine.cmbAltezzaEdificio
 
                                     'alias sistema idrico del generatore (x temp fissa)
                                     sidelegatoErede.boolSistemaGenerazioneTemperaturaFissa_2013 = si_origine.boolSistemaGenerazioneTemperaturaFissa_2013
