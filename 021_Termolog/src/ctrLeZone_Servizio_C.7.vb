@@ -396,6 +396,7 @@ Partial Public Class ctrLeZone_Servizio_C
             ' With an empty selection nothing was written, so the grid is not reloaded.
             If frm.listaZone.Count > 0 Then Carica_Griglia(False)
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -434,6 +435,7 @@ Partial Public Class ctrLeZone_Servizio_C
             ' The grid is reloaded only when at least one zone was chosen.
             If frm.listaZone.Count > 0 Then Carica_Griglia(False)
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -601,6 +603,7 @@ Partial Public Class ctrLeZone_Servizio_C
                 If frm.listaZone.Count > 0 Then Carica_Griglia(False)
 
             End If
+            frm.Dispose()
 
         Catch ex As Exception
 

@@ -193,6 +193,7 @@ Partial Public Class ctrLeZone_Servizio_C
                 Carica_Griglia(False)
             End If
         End If
+        Frm.Dispose()
 
 
     End Sub
@@ -209,7 +210,7 @@ Partial Public Class ctrLeZone_Servizio_C
         Dim DIRicevente As Archivi.cl_Distribuzione_SI_Aria_H_C
         Dim Frm As frmSI_CopiaSuUI
 
-        ' Every exception is swallowed, and zones processed before the failure keep their changes.
+        ' Any exception is shown to the user, and zones processed before the failure keep their changes.
         Try
 
             DI = ClGlobal.edificio.SistemiImpiantistici_C.Find(GetGUIDSI).DistribuzioneAeraulica
@@ -309,8 +310,9 @@ Partial Public Class ctrLeZone_Servizio_C
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        If Frm IsNot Nothing Then Frm.Dispose()
     End Sub
 
     Private Sub CtrIMPIANTO_Distribuzione_Aria1_CopiaAux(sender As Object, e As System.EventArgs) Handles CtrIMPIANTO_Distribuzione_Aria1.Copia_Aux
@@ -399,8 +401,9 @@ Partial Public Class ctrLeZone_Servizio_C
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        If Frm IsNot Nothing Then Frm.Dispose()
     End Sub
 
     Private Sub NuovoSistemaImpiantisticoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NuovoSistemaImpiantisticoToolStripMenuItem.Click
