@@ -540,7 +540,7 @@ Public Class ctrLeZone_Servizio_T
 
     Private Sub Mostra_BACS_ALTRO()
         Call Mostra_BACS(ctrBACS.MODALITA.ALTRO)
-        pStato = E_COSA_STO_FACENDO.E_MOSTRA_BACS_HWC
+        pStato = E_COSA_STO_FACENDO.E_MOSTRA_BACS_ALTRO
     End Sub
 
     ''' <summary>
