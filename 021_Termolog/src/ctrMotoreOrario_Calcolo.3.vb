@@ -380,7 +380,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
         ' Only user selections update pOldZona. Selections made with action Code keep the last
         ' user value.
         If e.Node Is Nothing OrElse e.Action = eTreeAction.Code Then Exit Sub
-        pOldZona = e.Node.Name
+        pOldZona = Me.cmbZone.SelectedNode.Name
 
     End Sub
 
