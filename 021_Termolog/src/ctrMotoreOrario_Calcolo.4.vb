@@ -120,8 +120,8 @@ Partial Public Class ctrMotoreOrario_Calcolo
 
 	''' <summary>
 	''' With both keys empty, selects the first child of the first unit under the first root node
-	''' that has children. A zone key containing "_" refers to a room and selects the first child of
-	''' the match. The selection changes only when exactly one node matches.
+	''' that has children. A zone key containing "_" refers to a room and selects the matching room
+	''' node. The selection changes only when exactly one node matches.
 	''' </summary>
 	Private Sub SelezionaNodo(guidUI As String, guidZN As String)
 		On Error Resume Next
@@ -143,7 +143,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
 		End If
 		If trovati.Length = 1 Then
 			If guidZN.Contains("_") Then
-				Me.cmbZone.AdvTree.SelectedNode = trovati(0).Nodes(0)
+				Me.cmbZone.AdvTree.SelectedNode = trovati(0)
 			Else
 				Me.cmbZone.AdvTree.SelectedNode = trovati(0)
 			End If
@@ -383,6 +383,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
 					nodoZona.Tooltip = "Zona climatizzata non calcolata"
 					nodoZona.Cells(nodoZona.Cells.Count - 1).Text = "NON CALCOLATA (è selezionabile solo se calcolata)"
 
+					nodoZona.Selectable = False
 				Else
 					nodoZona.Style = Me.cmbZone.AdvTree.Styles("stylenorm")
 					nodoZona.Tooltip = Tooltip.Replace("P=", "Potenza=")
