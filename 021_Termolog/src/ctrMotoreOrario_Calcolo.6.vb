@@ -182,7 +182,7 @@ Partial Public Class ctrMotoreOrario_Calcolo
 		' Wednesday gives 2 and the start moves back two days, never before dateStart.
 		Dim Giorni As Integer = data.DayOfWeek
 		If Giorni = 0 Then
-			Giorni = 7
+			Giorni = 6
 		Else
 			Giorni -= 1
 		End If
