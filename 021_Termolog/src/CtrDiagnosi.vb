@@ -835,14 +835,14 @@ Public Class ctrDiagnosi
             Strumenti.Griglia.UnisciGriglie(greport, New GridControl() {gridComb1, gridDiagnosi})
         End If
 
-        ' Printing sends gridDiagnosi alone. Only the export uses the merged grid.
         If stampa Then
-            Strumenti.Griglia.Stampa(gridDiagnosi)
+            Strumenti.Griglia.Stampa(greport)
         Else
             Strumenti.Griglia.EsportaXLS(greport, varprogetto, False, True, Syncfusion.GridExcelConverter.ConverterOptions.RowHeaders Or Syncfusion.GridExcelConverter.ConverterOptions.ColumnHeaders)
         End If
 
         Me.Controls.Remove(greport)
+        greport.Dispose()
 
     End Function
 

@@ -115,12 +115,13 @@ Public Class ctrMotoreOrario_Calibrazione
         End If
 
         If stampa Then
-            Strumenti.Griglia.Stampa(gridDiagnosi)
+            Strumenti.Griglia.Stampa(gridTOT)
         Else
             Strumenti.Griglia.EsportaXLS(gridTOT, varprogetto, False, True, Syncfusion.GridExcelConverter.ConverterOptions.RowHeaders Or Syncfusion.GridExcelConverter.ConverterOptions.ColumnHeaders)
         End If
 
         Me.Controls.Remove(gridTOT)
+        gridTOT.Dispose()
 
     End Function
 
