@@ -97,13 +97,16 @@ Public Class ctrMotoreOrario_Sonda
         'di default seleziona la prima sonda
         On Error Resume Next
         If cmbSonde.AdvTree.Nodes.Count = 0 Then Exit Sub
-        If cmbSonde.AdvTree.Nodes(0).Nodes.Count = 0 Then Exit Sub
-        ' Selection walks category, structure and sonda through the first child only. Since
-        ' Nodes(0) is always the wall category, nothing is selected when no wall has a sonda.
-        If cmbSonde.AdvTree.Nodes(0).Nodes(0).Nodes.Count = 0 Then Exit Sub
-        cmbSonde.AdvTree.SelectedNode = cmbSonde.AdvTree.Nodes(0).Nodes(0).Nodes(0)
-        cmbSonde.AdvTree.SelectedNode.ExpandAll()
-        cmbSonde.AdvTree.SelectedNode.EnsureVisible()
+        ' Selection takes the first category that has a structure with a sonda, then walks
+        ' structure and sonda through the first child only.
+        For Each nodoTipo As DevComponents.AdvTree.Node In cmbSonde.AdvTree.Nodes
+            If nodoTipo.Nodes.Count > 0 AndAlso nodoTipo.Nodes(0).Nodes.Count > 0 Then
+                cmbSonde.AdvTree.SelectedNode = nodoTipo.Nodes(0).Nodes(0)
+                cmbSonde.AdvTree.SelectedNode.ExpandAll()
+                cmbSonde.AdvTree.SelectedNode.EnsureVisible()
+                Exit For
+            End If
+        Next
 
     End Sub
 
@@ -143,6 +146,9 @@ Public Class ctrMotoreOrario_Sonda
             cmbSonde.AdvTree.Nodes.Add(nodoBase)
 
             nodoBase = CreaNodoTipoStruttura(chiaveFINESTRA, "Serramenti", My.Resources.Resources.finestr_16)
+            cmbSonde.AdvTree.Nodes.Add(nodoBase)
+
+            nodoBase = CreaNodoTipoStruttura(chiaveSTRUVSTERRENO, "Strutture verso terreno", My.Resources.Resources.parete_16)
             cmbSonde.AdvTree.Nodes.Add(nodoBase)
 
             nodoBase = CreaNodoTipoStruttura(chiavePONTE, "Ponti termici", My.Resources.Resources.ponte_vert_16)
@@ -338,11 +344,11 @@ Public Class ctrMotoreOrario_Sonda
         ready = False
 
         Dim startWeekDate As DateTime = data
-        ' Monday becomes 0, Tuesday 1 and so on up to Saturday 5, while Sunday becomes 7. Example:
+        ' Monday becomes 0, Tuesday 1 and so on up to Saturday 5, while Sunday becomes 6. Example:
         ' a Wednesday gives 2, so Dal moves back to the Monday.
         Dim wd As Integer = CInt(data.DayOfWeek())
         If wd = 0 Then
-            wd = 7
+            wd = 6
         Else
             wd -= 1
         End If
@@ -506,9 +512,12 @@ Public Class ctrMotoreOrario_Sonda
             Dim nomeSonda As String = String.Empty
             Dim aeli As Double = 0
             Dim newdata As List(Of Double) = Nothing
+            Dim posSonda As Integer = 0
 
             For Each item As KeyValuePair(Of Integer, TERMOLOG.Archivi.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Probes) In MotoreOrario.Sonde
                 nomeSonda = String.Format("{0} ({1})", MotoreOrario.structures(item.Key).Name, MotoreOrario.structures(item.Key).Codice)
+                If posSonda < visibilityGraficoSonde.Count Then dataVisibility(nomeSonda) = visibilityGraficoSonde(posSonda)
+                posSonda += 1
 
                 'MI SERVE PER TOGLIERE L'APPORTO INTERNO DALLA TS AL FINE DI FAR SCENDERE LA LINEA DEL GRAFICO SONDE
                 aeli = MotoreOrario.structures(item.Key).Aeli
@@ -571,7 +580,7 @@ Public Class ctrMotoreOrario_Sonda
         Dim titolo As String = cmbSondeAsse.Text
 
         If isSemplificato Then
-            ChartJS_Sonda.SetGrafico_SondeSemplificato(titolo, CalendarSondeDal.SelectionStart, CalendarSondeDal.SelectionStart, dataSemplificato, cmbSondeAsse.SelectedIndex, dataVisibility)
+            ChartJS_Sonda.SetGrafico_SondeSemplificato(titolo, CalendarSondeDal.SelectionStart, CalendarSondeAl.SelectionStart, dataSemplificato, cmbSondeAsse.SelectedIndex, dataVisibility)
         Else
             ChartJS_Sonda.SetGrafico_Sonde(titolo, CalendarSondeDal.SelectionStart, CalendarSondeAl.SelectionStart, data, cmbSondeAsse.SelectedIndex, dataVisibility)
         End If
@@ -730,7 +739,7 @@ Public Class ctrMotoreOrario_Sonda
         Dim p() As String = params.ToString().Split("|"c)
 
         'se sono passati <=2 mesi allora fa l'intera linea ; se è più di due mesi allora legge il giornaliero
-        Dim x As Short = CShort(IIf(DateDiff(DateInterval.DayOfYear, CalendarSondeDal.SelectionStart, CalendarSondeAl.SelectionStart) > 62, 2, 1))
+        Dim x As Short = CShort(IIf(DateDiff(DateInterval.DayOfYear, CalendarSondeDal.SelectionStart, CalendarSondeAl.SelectionStart) >= 62, 2, 1))
 
         Dim endd As Short = CShort(p.Length - 1)
         For i As Short = 0 To endd Step x
@@ -761,10 +770,10 @@ Public Class ctrMotoreOrario_Sonda
         On Error Resume Next
         If e.Node Is Nothing Then Exit Sub
 
-        ' Draws the single-sonda chart directly, without checking ready or cmbSondeTipo.
+        ' Redraws through GraficoLungoSonda, which checks ready and cmbSondeTipo.
         IndiceSonda = CInt(cmbSonde.AdvTree.SelectedNode.Tag)
         NomeSonda = cmbSonde.AdvTree.SelectedNode.Text
-        GraficoSonda()
+        GraficoLungoSonda()
 
     End Sub
 
