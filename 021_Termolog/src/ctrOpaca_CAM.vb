@@ -341,8 +341,9 @@ Public Class ctrOpaca_CAM
         ' Set when the archived material is of type VOCI.
         F.Adduttanza = (mat.Tipo = TERMOLOG.Archivi.Elementi.E_MATERIALE.VOCI)
         F.PreparaPerModifica()
-        If F.ShowDialog = DialogResult.OK Then Return True
-        Return False
+        Dim esito As Boolean = (F.ShowDialog = DialogResult.OK)
+        F.Dispose()
+        Return esito
     End Function
 #End Region
 
