@@ -199,12 +199,12 @@ Public Class ctrOpaca_Dinamico
 
     Public Sub Registra(ByVal unaopaca As Archivi.Elementi.Opaca)
 
-        ' These four are converted unconditionally. The fields below are written only when their
-        ' text is numeric; otherwise the model keeps its previous value.
-        unaopaca.hre = CDbl(Me.txthre.Text)
-        unaopaca.hri = CDbl(Me.txthri.Text)
-        unaopaca.hce = CDbl(Me.txthce.Text)
-        unaopaca.hci = CDbl(Me.txthci.Text)
+        ' Each field is written only when its text is numeric; otherwise the model keeps its
+        ' previous value.
+        If IsNumeric(Me.txthre.Text) Then unaopaca.hre = CDbl(Me.txthre.Text)
+        If IsNumeric(Me.txthri.Text) Then unaopaca.hri = CDbl(Me.txthri.Text)
+        If IsNumeric(Me.txthce.Text) Then unaopaca.hce = CDbl(Me.txthce.Text)
+        If IsNumeric(Me.txthci.Text) Then unaopaca.hci = CDbl(Me.txthci.Text)
 
         If IsNumeric(Me.txtKEli5.Text) Then unaopaca.Keli1 = CDbl(Me.txtKEli5.Text)
         If IsNumeric(Me.txtKEli4.Text) Then unaopaca.Keli2 = CDbl(Me.txtKEli4.Text)
@@ -219,6 +219,7 @@ Public Class ctrOpaca_Dinamico
 
         If IsNumeric(Me.txtAlfaSol.Text) Then unaopaca.AlfaSol = CDbl(Me.txtAlfaSol.Text)
         unaopaca.UsaAlfaSol = Me.chkAlfaSol.Checked
+        unaopaca.SchemaUtente = Me.chkOrario_SchemaUtente.Checked
 
     End Sub
 
