@@ -64,7 +64,9 @@ Public Class ctrOpaca_Glaser
 	Public Sub New_Load()
 		' This draws outside a Paint event. The next repaint redraws the control through
 		' PicGlaser_Paint.
-		Calcolo_VerificaGlaser(PicGlaser.CreateGraphics)
+		Using g As Graphics = PicGlaser.CreateGraphics
+			Calcolo_VerificaGlaser(g)
+		End Using
 	End Sub
 	Private Sub Calcolo_VerificaGlaser(ByVal canvas As Graphics)
 		' Any failing step resumes at the next statement, so an error leaves a partly drawn plot
@@ -204,7 +206,10 @@ Public Class ctrOpaca_Glaser
 			format.LineAlignment = StringAlignment.Center
 			'Porta Temperature
 			canvas.DrawString(My.Resources.Temperatura_C, StrutValue.FontTesti, Brushes.RoyalBlue, X + 20, Y, format)
-			canvas.DrawLine(New Pen(Color.RoyalBlue, 2), X, Y, X + 20, Y)
+			Using Tpen As New Pen(Color.RoyalBlue, 2)
+				canvas.DrawLine(Tpen, X, Y, X + 20, Y)
+			End Using
+			format.Dispose()
 		End If
 
 		If btnGlaserT.Checked Then
@@ -228,8 +233,8 @@ Public Class ctrOpaca_Glaser
 
 			Dim Delta As Single = Disegno_Pressione.TMax - Disegno_Pressione.TMin
 
-			' In this order no zero-thickness point is appended for face 0, so the list has
-			' Count+1 entries.
+			' In this order a zero-thickness point is added at each end, so the list has
+			' Count+2 entries.
 			If (Struttura.Tipo.ToLower = "Parete".ToLower And Struttura.Orientamento = Archivi.Elementi.Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE) Or (Struttura.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.SuoloSemplice) Or (Struttura.TipoOpaca = Archivi.Elementi.Opaca.E_TIPO.Astratta) Then
 				Strato = New Draw.DrawPressione.Strato
 				Strato.PressioneVapore = VerificaDiGlaser.PressioneVaporeStrato(iCombo, DisegnoOpaca.Materiali.Count)
@@ -247,6 +252,11 @@ Public Class ctrOpaca_Glaser
 					Disegno_Pressione.Strati.Add(Strato)
 					Disegno_Pressione.Strati.Item(Disegno_Pressione.Strati.Count - 1).Nome = DisegnoOpaca.Materiali.Item(K).Nome & vbCrLf & "s=" & CStr(DisegnoOpaca.Materiali.Item(K).Spessore) & " mm"
 				Next
+				Strato = New Draw.DrawPressione.Strato
+				Strato.PressioneVapore = VerificaDiGlaser.PressioneVaporeStrato(iCombo, 0)
+				Strato.PressioneSaturazione = VerificaDiGlaser.PressioneSaturazioneStrato(iCombo, 0)
+				Strato.SpessoreInmm = 0
+				Disegno_Pressione.Strati.Add(Strato)
 
 			Else
 				For K = 0 To DisegnoOpaca.Materiali.Count - 1
@@ -272,8 +282,8 @@ Public Class ctrOpaca_Glaser
 				Sposta = DisegnoOpaca.BoxDisegno.Height * 0.1
 				Disegno_Pressione.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left, DisegnoOpaca.BoxDisegno.Top + Sposta, DisegnoOpaca.BoxDisegno.Height - (2 * Sposta), ScalaPlot, False)
 			Else
-				Sposta = DisegnoOpaca.BoxDisegno.Height * 0.1
-				Disegno_Pressione.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left, DisegnoOpaca.BoxDisegno.Top, DisegnoOpaca.BoxDisegno.Width - (2 * Sposta), ScalaPlot, True)
+				Sposta = DisegnoOpaca.BoxDisegno.Width * 0.1
+				Disegno_Pressione.Disegna(canvas, DisegnoOpaca.BoxDisegno.Left + Sposta, DisegnoOpaca.BoxDisegno.Top, DisegnoOpaca.BoxDisegno.Width - (2 * Sposta), ScalaPlot, True)
 			End If
 
 
@@ -302,12 +312,16 @@ Public Class ctrOpaca_Glaser
 			Dim format As New System.Drawing.StringFormat
 			format.LineAlignment = StringAlignment.Center
 			canvas.DrawString(My.Resources.Pressione_di_vapore_Pa, StrutValue.FontTesti, Brushes.RoyalBlue, X + 20, Y, format)
-			canvas.DrawLine(New Pen(Color.Green, 2), X, Y, X + 20, Y)
+			Using Gpen As New Pen(Color.Green, 2)
+				canvas.DrawLine(Gpen, X, Y, X + 20, Y)
+			End Using
 
 			Y += 10
 			canvas.DrawString(My.Resources.Pressione_di_saturazione_Pa, StrutValue.FontTesti, Brushes.RoyalBlue, X + 20, Y, format)
 			Dim Bpen As New Pen(Color.Red, 2)
 			canvas.DrawLine(Bpen, X, Y, X + 20, Y)
+			Bpen.Dispose()
+			format.Dispose()
 		End If
 	End Sub
 

@@ -242,6 +242,11 @@ Private Sub Calcolo_VerificaGlaser()
         DiPressioneOpaca.Strati.Add(strato)
         DiPressioneOpaca.Strati(DiPressioneOpaca.Strati.Count - 1).Nome = p_DisegnoOpaca.Materiali(k).Nome & vbNewLine & "s=" & p_DisegnoOpaca.Materiali(k).Spessore & " mm"
       Next
+      strato = New DrawPressione.Strato
+      strato.PressioneVapore = p_VerificaDiGlaser.PressioneVaporeStrato(MeseSelezionato, 0)
+      strato.PressioneSaturazione = p_VerificaDiGlaser.PressioneSaturazioneStrato(MeseSelezionato, 0)
+      strato.SpessoreInmm = 0
+      DiPressioneOpaca.Strati.Add(strato)
     Else
       For k As Integer = 0 To p_DisegnoOpaca.Materiali.Count - 1
         Dim strato As New DrawPressione.Strato
@@ -264,8 +269,8 @@ Private Sub Calcolo_VerificaGlaser()
       WidthFreccia = p_DisegnoOpaca.BoxDisegno.Height * 0.1
       DiPressioneOpaca.Disegna(contesto.Graphics, p_DisegnoOpaca.BoxDisegno.Left, p_DisegnoOpaca.BoxDisegno.Top + WidthFreccia, p_DisegnoOpaca.BoxDisegno.Height - 2 * WidthFreccia, scalaplot, False)
     Else
-      WidthFreccia = p_DisegnoOpaca.BoxDisegno.Height * 0.1
-      DiPressioneOpaca.Disegna(contesto.Graphics, p_DisegnoOpaca.BoxDisegno.Left, p_DisegnoOpaca.BoxDisegno.Top, p_DisegnoOpaca.BoxDisegno.Width - 2 * WidthFreccia, scalaplot, True)
+      WidthFreccia = p_DisegnoOpaca.BoxDisegno.Width * 0.1
+      DiPressioneOpaca.Disegna(contesto.Graphics, p_DisegnoOpaca.BoxDisegno.Left + WidthFreccia, p_DisegnoOpaca.BoxDisegno.Top, p_DisegnoOpaca.BoxDisegno.Width - 2 * WidthFreccia, scalaplot, True)
     End If
 
     'Disegna la scala delle pressioni

@@ -1078,6 +1078,11 @@ Public Class frm_Verifica
                     p_DiagP.Strati.Add(strato)
                     p_DiagP.Strati(p_DiagP.Strati.Count - 1).Nome = pDisegno.Materiali(i).Nome & vbCrLf & "s=" & pDisegno.Materiali(i).Spessore & " mm"
                 Next
+                PrimoStrato = New DrawPressione.Strato
+                PrimoStrato.PressioneVapore = pGlaser.PressioneVaporeStrato(mese, 0)
+                PrimoStrato.PressioneSaturazione = pGlaser.PressioneSaturazioneStrato(mese, 0)
+                PrimoStrato.SpessoreInmm = 0
+                p_DiagP.Strati.Add(PrimoStrato)
             Else
                 For i As Integer = 0 To pDisegno.Materiali.Count - 1
                     Dim strato As New DrawPressione.Strato
@@ -1097,7 +1102,7 @@ Public Class frm_Verifica
                 xc = pDisegno.BoxDisegno.Height * 0.1
                 p_DiagP.Disegna(contestoc, pDisegno.BoxDisegno.Left, pDisegno.BoxDisegno.Top + xc, pDisegno.BoxDisegno.Height - 2 * xc, ScalaDisegno, False) ' Verticale
             Else
-                xc = pDisegno.BoxDisegno.Height * 0.1
+                xc = pDisegno.BoxDisegno.Width * 0.1
                 p_DiagP.Disegna(contestoc, pDisegno.BoxDisegno.Left + xc, pDisegno.BoxDisegno.Top, pDisegno.BoxDisegno.Width - 2 * xc, ScalaDisegno, True) ' Orizzontale
             End If
             ' Disegna gauge
