@@ -156,9 +156,9 @@ Partial Public Class ctrGestioneGeneratori
         ' 300, VAT 200 gives 1,200.00 for cooling and 1,500.00 otherwise. CSng keeps about seven
         ' significant digits before the N2 formatting, which uses the current culture.
         If Me.ServizioCentrale = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C Then
-            Me.txtCostoTotale.Text = CSng(Me.txtCostoMite.Value + Me.txtCostoIVA.Value).ToString("N2")
+            Me.txtCostoTotale.Text = CDec(Me.txtCostoMite.Value + Me.txtCostoIVA.Value).ToString("N2")
         Else
-            Me.txtCostoTotale.Text = CSng(Me.txtCostoMite.Value + Me.txtCostoNonMite.Value + Me.txtCostoIVA.Value).ToString("N2")
+            Me.txtCostoTotale.Text = CDec(Me.txtCostoMite.Value + Me.txtCostoNonMite.Value + Me.txtCostoIVA.Value).ToString("N2")
         End If
 
     End Sub

@@ -77,7 +77,7 @@ Public Class ctrOpaca_Mite
 
         ' The total shows two decimals in the current culture, e.g. 100 + 20 + 22 gives "142.00"
         ' or "142,00".
-        txtCostoTotale.Text = CSng(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
+        txtCostoTotale.Text = CDec(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
 
 
     End Sub

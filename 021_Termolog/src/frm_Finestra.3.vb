@@ -382,7 +382,7 @@ Partial Public Class frm_Finestra
         On Error Resume Next
         ' One handler serves all four cost boxes. For example, 1000 + 200 + 300 + 110 gives
         ' "1,610.00".
-        txtCostoTotale.Text = CSng(txtCostoMite.Value + txtCostoSchermatura.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
+        txtCostoTotale.Text = CDec(txtCostoMite.Value + txtCostoSchermatura.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
     End Sub
 
     Private Sub cmdAiuto_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAiuto.Click

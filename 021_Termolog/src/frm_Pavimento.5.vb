@@ -433,7 +433,7 @@ Partial Class frm_Pavimento
         On Error Resume Next
         ' All three cost boxes share this handler. For example, 1000 + 200 + 264 displays
         ' "1,464.00", with separators following the current culture.
-        txtCostoTotale.Text = CSng(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
+        txtCostoTotale.Text = CDec(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
     End Sub
 
     Private Sub cmbProtezioneVento_SelectedIndexChanged(eventSender As Object, eventArgs As EventArgs) Handles cmbProtezioneVento.SelectedIndexChanged

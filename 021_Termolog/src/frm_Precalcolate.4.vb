@@ -641,7 +641,7 @@ Partial Public Class frm_Precalcolate
         On Error Resume Next
         ' The total is the sum of the three cost fields, converted to Single and shown with two
         ' decimals in the current culture.
-        txtCostoTotale.Text = CSng(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
+        txtCostoTotale.Text = CDec(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
     End Sub
 
     ''' <summary>

@@ -255,7 +255,7 @@ Partial Public Class frm_Progetta
     ''' </summary>
     Private Sub txtCostoMite_ValueChanged(sender As Object, e As EventArgs) Handles txtCostoMite.ValueChanged, txtCostoNonMite.ValueChanged, txtCostoIVA.ValueChanged
         On Error Resume Next
-        txtCostoTotale.Text = CSng(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
+        txtCostoTotale.Text = CDec(txtCostoMite.Value + txtCostoNonMite.Value + txtCostoIVA.Value).ToString("N2")
     End Sub
 
 #End Region
