@@ -178,10 +178,9 @@ Public Class ctrOpaca_Nome
         End If
 
 
-        ' The display rounds to one decimal and Registra parses the text back, so an area of 12.34
-        ' is saved as 12.3 after a load/save round trip. L and H keep two decimals and the angle
-        ' none, so 12.6 becomes 13.
-        txtArea.Text = Struttura.AreaImposta.ToString("0.0")
+        ' The display shows two decimals and Registra parses the text back. L and H keep two
+        ' decimals as well and the angle none, so 12.6 becomes 13.
+        txtArea.Text = Struttura.AreaImposta.ToString("0.00")
         ' SfasamentoColore indexes the chiaro, medio, scuro order set in initForm.
         cmbColore.SelectedIndex = Struttura.SfasamentoColore
         txtAngolo.Text = Struttura.Angolo.ToString("0")
@@ -359,12 +358,13 @@ Public Class ctrOpaca_Nome
         ' Index -1 has no item, so only the background is drawn.
         If e.Index = -1 Then Exit Sub
 
-        Dim _sf As New StringFormat
+        Using _sf As New StringFormat
         _sf.Alignment = StringAlignment.Near
         _sf.LineAlignment = StringAlignment.Center
         ' The text is centred vertically. For example, Top 19 and Height 19 put the baseline
         ' centre at y 28.5.
         e.Graphics.DrawString("Disperde verso → " & cmbDisperdeVerso.Items(e.Index).ToString, cmbDisperdeVerso.Font, Brushes.Black, 3, CType(e.Bounds.Top + (e.Bounds.Height / 2), Single), _sf)
+        End Using
 
     End Sub
 
