@@ -190,7 +190,7 @@ Public Class ctrOpaca_Norma
                     Me.cmbComune.SelectedIndex = 0
                     Me.cmbComune.DroppedDown = False
                 End If
-                If Archivi.Elementi.Comune.getTmax(Me.cmbComune.Text, nomeDb) = 0 Then
+                If Me.cmbComune.Items.Count > 1 AndAlso Archivi.Elementi.Comune.getTmax(Me.cmbComune.Text, nomeDb) = 0 Then
                     If MsgBox(My.Resources.Attenzione_il_comune_che_hai_s, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                         Call Calcolo_CalcolaComune()
                     End If
@@ -456,6 +456,8 @@ Public Class ctrOpaca_Norma
 
         Me.istanzaOpaca.VerificaGlaserAutomatica = Me.chkGlaserAuto.Checked
         Me.istanzaOpaca.StrutturaOggettoIntervento = Me.chkIntervento.Checked
+        If IsNumeric(Me.txtboxUprima.Text) Then Me.istanzaOpaca.UPrima = CDbl(Me.txtboxUprima.Text)
+        Me.istanzaOpaca.Insufflaggio = Me.CmbIsolamento.SelectedIndex
         Me.istanzaOpaca.siCip = Me.chkCip.Checked
         ' Cip before the works is saved as 0 whenever the Cip check is off.
         Me.istanzaOpaca.CipPrima = CDbl(IIf(Me.chkCip.Checked, Me.txtCip.Value, 0))
