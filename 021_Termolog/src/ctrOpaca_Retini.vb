@@ -100,10 +100,10 @@ Public Class ctrOpaca_Retini
             End If
             myDrawMat.Materiale_DisegnaRiempimento(currentPictureBox, myval, pattMatColore, coloreIndex, pattMatR, pattMatG, tipomat)
             ' The name is the drag payload, split by "|": materiale|R|G|line ARGB|background ARGB.
-            ' Index 3, grey on white, gives "materiale|8|3|-8355712|-1".
+            ' Index 3, grey on white, gives "materiale|8|4|-8355712|-1".
             currentPictureBox.Name = "materiale|"
             If myLoop <= 13 Then
-                currentPictureBox.Name &= "8|" & myLoop.ToString
+                currentPictureBox.Name &= "8|" & (myLoop + 1).ToString
             Else
                 currentPictureBox.Name &= (myLoop - 14).ToString & "|1"
             End If
