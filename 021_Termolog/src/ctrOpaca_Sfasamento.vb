@@ -160,6 +160,9 @@ Public Class ctrOpaca_Sfasamento
                     ChartControl2.Series(0).Style.Border.Width = 3.0
                     ChartControl2.Series(0).Style.Border.Color = Color.FromArgb(180, 0, 0, 255)
 
+                    ChartControl2.PrimaryXAxis.SetRange(New Syncfusion.Windows.Forms.Chart.MinMaxInfo(0, 24, 1.0))
+                    ChartControl2.PrimaryXAxis.DesiredIntervals = 24
+
                     Sfasa.GetMaxMinTPerGrafico(maxY, minY)
 
                     ' This snaps the Y range to even degrees with a 2-degree margin. CLng rounds
@@ -183,6 +186,8 @@ Public Class ctrOpaca_Sfasamento
 
                     ' minY and maxY are whole even numbers at this point, so the Integer counter
                     ' hits them exactly and the labels fall on every even degree.
+                    ChartControl1.PrimaryYAxis.Labels.Clear()
+                    ChartControl2.PrimaryYAxis.Labels.Clear()
                     For i As Integer = minY To maxY Step 2
                         ChartControl1.PrimaryYAxis.Labels.Add(New Syncfusion.Windows.Forms.Chart.ChartAxisLabel(CStr(i), Color.Black, fontNuovoPiccolo, i, "", Syncfusion.Windows.Forms.Chart.ChartValueType.Custom))
 
@@ -285,6 +290,8 @@ Public Class ctrOpaca_Sfasamento
                     ' from 0 to 31 with 32 intervals.
                     ChartControl2.PrimaryXAxis.Range = New Syncfusion.Windows.Forms.Chart.MinMaxInfo(0, 23 + nru, 1.0)
                     ChartControl2.PrimaryXAxis.DesiredIntervals = 24 + nru
+                    ChartControl1.PrimaryYAxis.Labels.Clear()
+                    ChartControl2.PrimaryYAxis.Labels.Clear()
 
 
                     Sfasa.GetMaxMinTPerGrafico(maxY, minY)
@@ -705,7 +712,9 @@ Public Class ctrOpaca_Sfasamento
         ' kkk starts False, so odd rows become WhiteSmoke and even rows White.
         For i As Integer = 1 To foglioSfasamento.RowCount
             kkk = Not kkk
-            If kkk Then
+            If foglioSfasamento(i, 2).Text = "-" Then
+                foglioSfasamento.RowStyles(i).BackColor = Color.Yellow
+            ElseIf kkk Then
                 foglioSfasamento.RowStyles(i).BackColor = Color.WhiteSmoke
             Else
                 foglioSfasamento.RowStyles(i).BackColor = Color.White
@@ -830,8 +839,11 @@ Public Class ctrOpaca_Sfasamento
         Dim gScreen As Graphics = Graphics.FromImage(bmp)
         gScreen.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         disegnatore.Disegna(gScreen, New Rectangle(0, 0, PictureBox1.Width, PictureBox1.Height), 0.9, False, False)
+        gScreen.Dispose()
 
+        Dim vecchia As Image = PictureBox1.Image
         PictureBox1.Image = bmp
+        If vecchia IsNot Nothing Then vecchia.Dispose()
     End Sub
 
     ''' <summary>

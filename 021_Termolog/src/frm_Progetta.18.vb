@@ -76,6 +76,7 @@ Partial Public Class frm_Progetta
 
         ' Ymin is even here, so the labels fall on every second degree starting from the lower
         ' bound.
+        ChartControl1.PrimaryYAxis.Labels.Clear()
         For i As Integer = Ymin To Ymax Step 2
             ChartControl1.PrimaryYAxis.Labels.Add(New ChartAxisLabel(CStr(i), Color.Black, Strumenti.Programma.fontNuovoPiccolo, i, "", ChartValueType.Custom))
         Next
