@@ -193,7 +193,7 @@ Public Class ctrOpaca_Stratigrafia
 				foglio.Item(iMAT, E_COLONNA.DistanzaProduzione).Text = ""
 				' Choose returns Nothing for an index outside 1 to 3, so a distance of 0 leaves
 				' the cell blank.
-				foglio.Item(iMAT, E_COLONNA.DistanzaProduzione).Text = Choose(m.DistanzaProduzione, "<150", " 150-250", " 250-300")
+				foglio.Item(iMAT, E_COLONNA.DistanzaProduzione).Text = Choose(m.DistanzaProduzione, "<150", "150-250", "250-300")
 
 				foglio.Item(iMAT, E_COLONNA.Materiale).CellTipText = foglio.Item(iMAT, E_COLONNA.Materiale).Text
 
@@ -346,7 +346,7 @@ Public Class ctrOpaca_Stratigrafia
 					If Archivi.Elementi.Materiale.MaterialeEsiste(Me.nomeDB, nomeIntercapedine, 103, id) Then
 						'---Devo segnare il legame tra il materiale e l'Intercapedine prima di metterlo nel Db (id / imaster)
 						Dim m As New Archivi.Elementi.Materiale
-						m.RetrieveFromId(Me.nomeDB, Me.foglio.Item(R, E_COLONNA.IDMateriale).CellValue)
+						m.RetrieveFromId(Me.nomeDB, id)
 						m.Lambda = Me.foglio.Item(R, E_COLONNA.Lambda).CellValue
 						m.IdMaster = Me.foglio.Item(R, E_COLONNA.IDMateriale).CellValue
 						m.writeOnDB(Me.nomeDB, False)
@@ -433,7 +433,7 @@ Public Class ctrOpaca_Stratigrafia
 
 		InitButton(btnCalcResSup, "Calcola resistenze", Archivi.My.Resources.calcola_resistenza_24, My.Resources.Calcola_la_resistenza_superfic)
 
-		Me.foglio.Model.Options.ControllerOptions = CInt(Me.foglio.Model.Options.ControllerOptions & 8) 'rendo il controllore solo visualizzazione
+		Me.foglio.Model.Options.ControllerOptions = CInt(Me.foglio.Model.Options.ControllerOptions Or 8) 'rendo il controllore solo visualizzazione
 
 
 		Struttura_initGrid()
@@ -608,7 +608,7 @@ Public Class ctrOpaca_Stratigrafia
 		On Error Resume Next
 		' Thickness and emissivity entries are stored as absolute values. An empty entry is
 		' ignored.
-		If Me.foglio.CurrentCell.ColIndex = E_COLONNA.Spessore Or Me.foglio.CurrentCell.ColIndex = E_COLONNA.EpsilonI Or Me.foglio.CurrentCell.ColIndex = E_COLONNA.EpsilonE Then
+		If Me.foglio.CurrentCell.ColIndex = E_COLONNA.Spessore Then
 			Dim v As String = Me.foglio.Item(Me.foglio.CurrentCell.RowIndex, Me.foglio.CurrentCell.ColIndex).Text
 			If v = "" Then Exit Sub
 			Dim riga As Integer = Me.foglio.CurrentCell.RowIndex
@@ -617,6 +617,7 @@ Public Class ctrOpaca_Stratigrafia
 			'"Sistema il segno non negativio
 			Me.foglio.Item(Me.foglio.CurrentCell.RowIndex, Me.foglio.CurrentCell.ColIndex).Text = vv
 		ElseIf Struttura_isVetro(True) AndAlso (Me.foglio.CurrentCell.ColIndex = E_COLONNA.EpsilonI Or Me.foglio.CurrentCell.ColIndex = E_COLONNA.EpsilonE) Then
+			Me.foglio.Item(Me.foglio.CurrentCell.RowIndex, Me.foglio.CurrentCell.ColIndex).Text = Math.Abs(CSng(Me.foglio.Item(Me.foglio.CurrentCell.RowIndex, Me.foglio.CurrentCell.ColIndex).Text))
 			RaiseEvent Calcolo_Calcola(Me, New System.EventArgs)
 
 
@@ -872,7 +873,9 @@ Public Class ctrOpaca_Stratigrafia
 			Dim nodonome As String = e.Data.GetData(GetType(DevComponents.AdvTree.Node)).name
 			' The id is the node name without its first character.
 			Dim idMateriale As Integer = CInt(nodonome.Substring(1))
-			If Sostituisco(riga, idMateriale, ko, e.KeyState) Then
+			Dim mDrag As New Archivi.Elementi.Materiale
+			mDrag.RetrieveFromId(Me.nomeDB, idMateriale)
+			If Sostituisco(riga, CInt(mDrag.Tipo), ko, e.KeyState) Then
 				e.Effect = DragDropEffects.Move
 			Else
 				e.Effect = DragDropEffects.Copy
@@ -1272,7 +1275,7 @@ Public Class ctrOpaca_Stratigrafia
 		If isAdduttanza(LastRow) Then
 			rowFine = LastRow - 1
 		Else
-			rowInizio = LastRow
+			rowFine = LastRow
 		End If
 
 		'inserisco n right scelte
@@ -1721,13 +1724,13 @@ Public Class ctrOpaca_Stratigrafia
 		foglio.Item(riga, E_COLONNA.Capacita).CellValue = materiale.Capacita
 		foglio.Item(riga, E_COLONNA.ViscositaDinamica).CellValue = materiale.ViscositaDinamica
 		foglio.Item(riga, E_COLONNA.RigiditaDinamica).CellValue = materiale.RigiditàDinamica
-		foglio.Item(riga, E_COLONNA.I_riciclabilità).CellValue = materiale.Riciclabile
-		foglio.Item(riga, E_COLONNA.I_riciclo).CellValue = materiale.Riciclato
-		foglio.Item(riga, E_COLONNA.Rinnovabile).CellValue = materiale.Rinnovabile
-		foglio.Item(riga, E_COLONNA.Rivestimento).CellValue = materiale.Rivestimento
+		foglio.Item(riga, E_COLONNA.I_riciclabilità).CellValue = IIf(materiale.Riciclabile, 1, 0)
+		foglio.Item(riga, E_COLONNA.I_riciclo).CellValue = IIf(materiale.Riciclato, 1, 0)
+		foglio.Item(riga, E_COLONNA.Rinnovabile).CellValue = IIf(materiale.Rinnovabile, 1, 0)
+		foglio.Item(riga, E_COLONNA.Rivestimento).CellValue = IIf(materiale.Rivestimento, 1, 0)
 
-		foglio.Item(riga, E_COLONNA.CAM).CellValue = materiale.siDisCAM
-		foglio.Item(riga, E_COLONNA.CAM1).CellValue = materiale.Strutturale
+		foglio.Item(riga, E_COLONNA.CAM).CellValue = IIf(materiale.siDisCAM, 1, 0)
+		foglio.Item(riga, E_COLONNA.CAM1).CellValue = IIf(materiale.Strutturale, 1, 0)
 		foglio.Item(riga, E_COLONNA.CAM2).CellValue = materiale.CategoriaCAM
 		foglio.Item(riga, E_COLONNA.CAM3).CellValue = materiale.IndiceRiciclo
 		foglio.Item(riga, E_COLONNA.CAM4).CellValue = materiale.IndiceRiciclabilità

@@ -718,7 +718,7 @@ Partial Public Class frm_Progetta
         If isAdduttanza(ultimaRiga) Then
             lastRowIndex = ultimaRiga - 1
         Else
-            reversIndex = ultimaRiga
+            lastRowIndex = ultimaRiga
         End If
 
         ' Layers are reversed by appending copies of them after the last layer, in reverse order,

@@ -155,7 +155,7 @@ Partial Public Class frm_Progetta
     ''' </summary>
     Private Sub foglio_CurrentCellEditingComplete(sender As Object, e As EventArgs) Handles foglio.CurrentCellEditingComplete
         On Error Resume Next
-        If foglio.CurrentCell.ColIndex = 2 Or foglio.CurrentCell.ColIndex = 10 Or foglio.CurrentCell.ColIndex = 11 Then
+        If foglio.CurrentCell.ColIndex = 2 Then
             Dim Testo = foglio.Item(foglio.CurrentCell.RowIndex, foglio.CurrentCell.ColIndex).Text
             If Testo = "" Then Exit Sub
             Dim r As Integer = foglio.CurrentCell.RowIndex
@@ -164,6 +164,7 @@ Partial Public Class frm_Progetta
             foglio.Item(foglio.CurrentCell.RowIndex, foglio.CurrentCell.ColIndex).Text = sp
         Else
             If Struttura_isVetro(True) AndAlso (foglio.CurrentCell.ColIndex = 10 Or foglio.CurrentCell.ColIndex = 11) Then
+                foglio.Item(foglio.CurrentCell.RowIndex, foglio.CurrentCell.ColIndex).Text = Math.Abs(CSng(foglio.Item(foglio.CurrentCell.RowIndex, foglio.CurrentCell.ColIndex).Text))
                 Calcolo_Calcola(False)
 
             End If
@@ -415,7 +416,9 @@ Partial Public Class frm_Progetta
         If row > 0 And col > 0 Then
             foglio.CurrentCell.MoveTo(row, col, CType(4, GridSetCurrentCellOptions), True)
             Dim str As String = e.Data.GetData(GetType(DevComponents.AdvTree.Node)).name
-            Dim tag As Integer = str.Substring(1)
+            Dim mDrag As New TERMOLOG.Archivi.Elementi.Materiale
+            mDrag.RetrieveFromId(nomeDb, CInt(str.Substring(1)), False)
+            Dim tag As Integer = mDrag.Tipo
             ' Move signals that the drop would replace the row, and Copy that it would insert
             ' a new one.
             If Sostituisco(row, tag, sost, e.KeyState) = True Then

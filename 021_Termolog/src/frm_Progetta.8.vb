@@ -90,10 +90,10 @@ Partial Public Class frm_Progetta
         foglio(riga, 28).CellValue = materiale.ViscositaDinamica
         foglio(riga, 35).CellValue = materiale.RigiditàDinamica
 
-        foglio(riga, 30).CellValue = materiale.Riciclabile
-        foglio(riga, 29).CellValue = materiale.Riciclato
-        foglio(riga, 31).CellValue = materiale.Rinnovabile
-        foglio(riga, 32).CellValue = materiale.Rivestimento
+        foglio(riga, 30).CellValue = IIf(materiale.Riciclabile, 1, 0)
+        foglio(riga, 29).CellValue = IIf(materiale.Riciclato, 1, 0)
+        foglio(riga, 31).CellValue = IIf(materiale.Rinnovabile, 1, 0)
+        foglio(riga, 32).CellValue = IIf(materiale.Rivestimento, 1, 0)
 
         If materiale.Tipo <> 0 Then
             ' In the general archive the check follows the certifier view. In a project it follows

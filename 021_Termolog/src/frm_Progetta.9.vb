@@ -606,7 +606,7 @@ Partial Public Class frm_Progetta
                             '09/06/20014
                             'cosa fare: devo sovrascrivere il valore della conducibilità di quello sullo strato per il materiale che già esiste
                             Dim m As New Archivi.Elementi.Materiale
-                            m.RetrieveFromId(nomeDb, foglio(i, 7).CellValue, False)
+                            m.RetrieveFromId(nomeDb, idMuU, False)
                             m.Lambda = foglio(i, 8).CellValue
                             m.IdMaster = foglio(i, 7).CellValue
                             m.writeOnDB(nomeDb, False, False, Nothing)
