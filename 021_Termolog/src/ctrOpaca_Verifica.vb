@@ -44,7 +44,9 @@ Public Class ctrOpaca_Verifica
     ''' repaints come from the Paint handler. The public fields must be set before this call.
     ''' </summary>
     Public Sub New_Load()
-        Call Struttura_DisegnaVerifica(PicTrasmittanza.CreateGraphics)
+        Using g As Graphics = PicTrasmittanza.CreateGraphics
+            Call Struttura_DisegnaVerifica(g)
+        End Using
     End Sub
     ''' <summary>
     ''' On Error Resume Next skips any failing statement and drawing carries on, so a missing value
@@ -74,12 +76,12 @@ Public Class ctrOpaca_Verifica
         ' In archive mode the limits need a year and a climatic zone; without either the panel
         ' stays blank.
         If Me.LavoroSuArchivioGenerale Then
-            If Me.Anno = "" Then Exit Sub
-            If Me.IndiceZonaComune = -1 Then Exit Sub
+            If Me.Anno = "" Then GoTo fine
+            If Me.IndiceZonaComune = -1 Then GoTo fine
         End If
 
         ' A structure with no thickness has no results to show, so the panel stays blank.
-        If Me.Struttura.Spessore <= 0 Then Exit Sub
+        If Me.Struttura.Spessore <= 0 Then GoTo fine
 
         ' Resets the tooltip to the general U-limit text on every paint.
         Call Struttura_AggiornaToolTipVerificaU()
@@ -132,7 +134,7 @@ Public Class ctrOpaca_Verifica
             VerificaTrasmittanza = Me.Calcolo_CalcolaULimiteRispettoAllaFormSB()
             If Strumenti.Programma.VersioneDEMO Then
                 s = My.Resources.Trasmittanza_Demo
-                canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, sngTop, 16, 16))
+                canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, ycentro(0) - 16, 16, 16))
                 sngLeft = sngPadding * 8 'pensavo che questo padding fosse per i bordi immagine ma non so
                 sngTop = 12
                 b = New SolidBrush(Color.Black)
@@ -164,7 +166,7 @@ Public Class ctrOpaca_Verifica
             ' A structure of Tipo "Vetro" stops after this row, with no separator and no later
             ' checks.
             If Me.Tipo = "Vetro" Then
-                Exit Sub
+                GoTo fine
             Else
                 sngTop -= 5  ' 30 left 
                 canvas.DrawLine(pen, 30, ycentro(0) + h / 2 - 2, canvas.VisibleClipBounds.Width - 10, ycentro(0) + h / 2 - 2)
@@ -180,10 +182,11 @@ Public Class ctrOpaca_Verifica
         '============================================
         '============================================
         If Not isVetro AndAlso Me.chkTrasmittanza_Checked Then
+            If b IsNot Nothing Then b.Dispose()
 
             If Strumenti.Programma.VersioneDEMO Then
                 s = My.Resources.Trasmittanza_Demo
-                canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, sngTop, 16, 16))
+                canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, ycentro(1 - indice) - 16, 16, 16))
                 sngLeft = sngPadding * 8 'pensavo che questo padding fosse per i bordi immagine ma non so
                 sngTop = 12
                 b = New SolidBrush(Color.Black)
@@ -212,7 +215,7 @@ Public Class ctrOpaca_Verifica
             End If
 
             If Me.Tipo = "Vetro" Then
-                Exit Sub
+                GoTo fine
             Else
                 sngTop -= 5  ' 30 left 
                 canvas.DrawLine(pen, 30, ycentro(1 - indice) + h / 2 - 2, canvas.VisibleClipBounds.Width - 10, ycentro(1 - indice) + h / 2 - 2)
@@ -230,10 +233,11 @@ Public Class ctrOpaca_Verifica
         '============================================
 
         If Not isVetro AndAlso Me.chkIgro_Checked Then
+            If b IsNot Nothing Then b.Dispose()
             If Strumenti.Programma.VersioneDEMO Then
                 s = My.Resources.Condensa_superficiale_Demo
                 b = New SolidBrush(Color.Black)
-                canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, sngTop + 50, 16, 16))
+                canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, ycentro(2 - indice) - 16, 16, 16))
                 sngLeft = sngPadding * 8 'pensavo che questo padding fosse per i bordi immagine ma non so
                 sngTop += 50
                 canvas.DrawString(s, font10, b, RectangleVerd(2 - indice), fmt)
@@ -328,6 +332,7 @@ itsOver:
         ' hidden, and each hidden one adds 1 to indice. It is red only when the scan above stopped
         ' on a rejected layer.
         If Not isVetro AndAlso Me.chkIgro_Checked Then
+            If b IsNot Nothing Then b.Dispose()
             If Strumenti.Programma.VersioneDEMO Then
                 s = My.Resources.Condensa_interst_Demo
                 b = New SolidBrush(Color.Black)
@@ -418,6 +423,7 @@ itsOver:
                 ' Passes when the surface mass reaches the limit or YIE is strictly below Ylimite.
                 ' With a NaN YIE, Ylimite stays 0 and the comparison is false, so only the mass
                 ' decides.
+                If b IsNot Nothing Then b.Dispose()
                 If Me.Struttura.MassaTotale(False) >= md_VerificheDiLegge.LIMITE_Legge90_Massa_Superficiale Or Me.Struttura.Sfasamento_Y12_Modulo < Ylimite Then
                     canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, ycentro(4 - indice) - 16, 16, 16))
                     b = New SolidBrush(Color.Black)
@@ -431,6 +437,11 @@ itsOver:
                 canvas.DrawString(s, font10, b, RectangleVerd(4 - indice), fmt)
             End If
         End If
+fine:
+        If b IsNot Nothing Then b.Dispose()
+        If pen IsNot Nothing Then pen.Dispose()
+        If lgBrush IsNot Nothing Then lgBrush.Dispose()
+        fmt.Dispose()
     End Sub
 
     ''' <summary>
@@ -568,7 +579,7 @@ itsOver:
 
         Dim indice As Byte = 1
 
-        If Archivi.ClGlobal.prog.SuperBonus Then
+        If Not VetroBool AndAlso Archivi.ClGlobal.prog IsNot Nothing AndAlso Archivi.ClGlobal.prog.SuperBonus Then
             indice = 0
         End If
 
@@ -576,7 +587,7 @@ itsOver:
         ' Select Case True takes the first matching case. When hidden checks shift several rows
         ' onto the same rectangle, the earlier check's text wins.
         Select Case True
-            Case RectangleVerd(0).Contains(e.Location) AndAlso Archivi.ClGlobal.prog.SuperBonus
+            Case RectangleVerd(0).Contains(e.Location) AndAlso indice = 0
                 Call Struttura_AggiornaToolTipVerificaU("", "Confronto con il limite di trasmittanza del Decreto Requisiti Ecobonus")
             ' Each IIf subtracts the slots taken by checks that are hidden or skipped for glass.
             Case RectangleVerd(1 - indice - IIf(Me.chkTrasmittanza_Checked AndAlso Not VetroBool, 0, 1)).Contains(e.Location)
