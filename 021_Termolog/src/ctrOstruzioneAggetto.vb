@@ -143,8 +143,8 @@ Public Class ctrOstruzioneAggetto
                     txtOstruzioneEsterna_h.Text = Apporto.OstruzioneEsterna_h.ToString("N2")
                     lblUMOstruzioneEsterna_Angolo.Visible = Not (Apporto.OstruzioneEsterna_d > 0)
                     lblUMOstruzioneEsterna_d.Visible = (Apporto.OstruzioneEsterna_d > 0)
-                    ' The h unit label follows h itself, while the h field follows d.
-                    lblUMOstruzioneEsterna_h.Visible = (Apporto.OstruzioneEsterna_h > 0)
+                    ' The h unit label follows the h field, and both follow d.
+                    lblUMOstruzioneEsterna_h.Visible = (Apporto.OstruzioneEsterna_d > 0)
 
                 Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_ORIZZONTALE
                     PictureAggettoOrizzontale.Visible = True
@@ -164,6 +164,7 @@ Public Class ctrOstruzioneAggetto
                     ' the panel having been made visible above.
                     lblUMAggettoOrizzontale_H.Visible = txtAggettoOrizzontale_H.Visible
                     lblUMAggettoOrizzontale_b.Visible = txtAggettoOrizzontale_b.Visible
+                    lblUMAggettoOrizzontale_a.Visible = txtAggettoOrizzontale_a.Visible
 
                 Case TERMOLOG.Archivi.clApportoSolare.e_TIPOAPPORTO.AGGETTO_VERTICALE_SINISTRO
                     PictureAggettoVerticale_SX.Visible = True
@@ -227,6 +228,7 @@ Public Class ctrOstruzioneAggetto
         _f.Alignment = StringAlignment.Center
 
         e.Graphics.DrawString(s, Me.Font, Brushes.Black, _r, _f)
+        _f.Dispose()
     End Sub
 
     Private Sub PictureOstruzioneEsterna_Paint(sender As Object, e As PaintEventArgs) Handles PictureOstruzioneEsterna.Paint
@@ -240,6 +242,7 @@ Public Class ctrOstruzioneAggetto
         _f.Alignment = StringAlignment.Center
 
         e.Graphics.DrawString(s, Me.Font, Brushes.Black, _r, _f)
+        _f.Dispose()
     End Sub
 
 
