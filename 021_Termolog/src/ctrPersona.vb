@@ -2,6 +2,7 @@ Imports TERMOLOG.Strumenti
 
 Public Class ctrPersona
     Private Shared DictTitolo As Dictionary(Of Integer, String)
+    Private Shared TitoliCaricati As Boolean
     Public dizionario As New Dictionary(Of String, Integer)
 
 
@@ -69,11 +70,16 @@ Public Class ctrPersona
         On Error Resume Next
         ' Shared across all instances and loaded once, so title changes made later in the database
         ' are not seen here.
-        If DictTitolo Is Nothing Then
-            DictTitolo = New Dictionary(Of Integer, String)
+        If Not TitoliCaricati Then
+            Err.Clear()
+            Dim titoli As New Dictionary(Of Integer, String)
             For Each riga As DataRow In Archivi.ArchivioGenerale.DAAnagrafica.GetAppellativi(Programma.Nome_db).Rows
-                DictTitolo.Add(CInt(riga.Item("IDAppellativo")), CStr(riga.Item("Abbreviazione")))
+                If Not riga.IsNull("Abbreviazione") Then
+                    titoli.Add(CInt(riga.Item("IDAppellativo")), CStr(riga.Item("Abbreviazione")))
+                End If
             Next
+            DictTitolo = titoli
+            TitoliCaricati = (Err.Number = 0)
 
         End If
     End Sub
@@ -96,7 +102,7 @@ Public Class ctrPersona
         End If
         txtboxCognome.Clear()
         txtboxCognome.Text = Anagr.Text
-        ' Tag holds the chosen record ID, but getIstanza ignores it and looks up the text instead.
+        ' Tag holds the chosen record ID, which getIstanza uses before looking up the text.
         txtboxCognome.Tag = Anagr.ID
         Anagr = Nothing
     End Sub
@@ -122,6 +128,7 @@ Public Class ctrPersona
         On Error Resume Next
         ' getIstanza finds this record only if this text equals a key built by DatarowToString.
         txtboxCognome.Text = istanza.ToString
+        txtboxCognome.Tag = istanza.ID
 
     End Sub
     Public Function getIstanza() As TERMOLOG.Archivi.Elementi.clAnagrafica
@@ -129,14 +136,20 @@ Public Class ctrPersona
         Dim anag As New TERMOLOG.Archivi.Elementi.clAnagrafica
 
         If txtboxCognome.Text.Trim <> "" Then
-            ' The match is on the exact text; anything else returns an empty clAnagrafica.
-            If dizionario.ContainsKey(txtboxCognome.Text) Then
+            ' A chosen ID in Tag is used first; otherwise the match is on the exact text and anything else returns an empty clAnagrafica.
+            If txtboxCognome.Tag IsNot Nothing AndAlso CInt(txtboxCognome.Tag) > 0 Then
+                anag.RetrieveFromDbSqlce(CInt(txtboxCognome.Tag), False)
+            ElseIf dizionario.ContainsKey(txtboxCognome.Text) Then
                 anag.RetrieveFromDbSqlce(dizionario.Item(txtboxCognome.Text), False)
 
             End If
         End If
         Return anag
     End Function
+
+    Private Sub txtboxCognome_TextChanged(sender As Object, e As EventArgs) Handles txtboxCognome.TextChanged
+        txtboxCognome.Tag = 0
+    End Sub
 
     Private Sub btnElimina_Click(sender As Object, e As EventArgs) Handles btnElimina.Click
         txtboxCognome.Text = ""
