@@ -98,7 +98,7 @@ Partial Public Class ctrPompaDiCalore
         End If
 
         ' The Lombardia note leaves out printing in the Attestato di Prestazione Energetica.
-        If pProgettoCorrente.IsLombardia Then
+        If pProgettoCorrente IsNot Nothing AndAlso pProgettoCorrente.IsLombardia Then
             Label31.Text = "Questi dati sono utilizzati ai fini delle verifiche di legge"
 
         Else
