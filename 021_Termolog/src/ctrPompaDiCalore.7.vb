@@ -544,7 +544,7 @@ Partial Public Class ctrPompaDiCalore
             MsgBox(My.Resources.Seleziona_una_colonna_da_elimi, MsgBoxStyle.Information, My.Resources.Attenzione)
 
 
-        ElseIf dove.ColCount = 1 Then
+        ElseIf dove.ColCount = 1 OrElse String.IsNullOrEmpty(dove(1, 2).Text) Then
 
             MsgBox(My.Resources.Non_posso_eliminare_l_unica_te0, MsgBoxStyle.Information, My.Resources.Attenzione)
 
