@@ -86,9 +86,17 @@ Public Class ctrPreformCompensi
 
         ' Val turns non-numeric text into 0, so bad input reaches the host as zero rather than an
         ' error.
-        RaiseEvent avviaCompensi(CSng(Val(txtSupLorda.Text)), CSng(Val(txtValoreMQ.Text)), dammiStringaSelezione, chkSalva.Checked, nomeUnità)
+        RaiseEvent avviaCompensi(leggiNumero(txtSupLorda.Text), leggiNumero(txtValoreMQ.Text), dammiStringaSelezione, chkSalva.Checked, nomeUnità)
 
     End Sub
+
+    Private Function leggiNumero(ByVal testo As String) As Single
+        Dim valore As Double
+        If Double.TryParse(testo, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, valore) Then
+            Return CSng(valore)
+        End If
+        Return CSng(Val(testo))
+    End Function
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         RaiseEvent annulla()
