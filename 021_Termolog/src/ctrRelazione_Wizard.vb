@@ -271,7 +271,7 @@ Public Class ctrRelazione_Wizard
             prog.Wizard.Ill_TipoLampada = Me.CtrIlluminazioneLocale1.cmbIll_TipoLampada.SelectedIndex
             prog.Wizard.Ill_chkAccensioneContemporanea = Me.CtrIlluminazioneLocale1.chkIll_AccensioneContemporaneaApparecchi.Checked
             prog.Wizard.Ill_chkFattoreAssenza = Me.CtrIlluminazioneLocale1.chkIll_fa.Checked
-            prog.Wizard.Ill_fattoreAssenza = CDbl(Me.CtrIlluminazioneLocale1.txtIll_fa.Text)
+            If IsNumeric(Me.CtrIlluminazioneLocale1.txtIll_fa.Text) Then prog.Wizard.Ill_fattoreAssenza = CDbl(Me.CtrIlluminazioneLocale1.txtIll_fa.Text)
 
         End If
         ' The wall row on the Zona page is locked only when the drawing supplied data through
@@ -428,6 +428,9 @@ Public Class ctrRelazione_Wizard
         Dim jp As Archivi.Edificio.clDispersione_11300
 
         Dim cp As Archivi.Elementi.Precalcolata
+        Dim cpParete As Archivi.Elementi.Precalcolata
+        Dim pareteCorrente As Archivi.Edificio.clDispersione_11300
+        Dim areaDetrattaParete As Double
         Dim nsp As Archivi.Elementi.Finestra
         Dim lng As Double
         Dim k As Integer
@@ -579,6 +582,7 @@ Public Class ctrRelazione_Wizard
                 If clGlobal.prog.Wizard.Wizard_struttureDisperdenti(gg).lunghezza > 0 Then
                     cp = New Archivi.Elementi.Precalcolata
                     cp.RetrieveFromId(File_DB, clGlobal.prog.Wizard.ID_Struttura(0), Nothing)
+                    cpParete = cp
 
                     lng = clGlobal.prog.Wizard.Wizard_struttureDisperdenti(gg).lunghezza
                     ' Wall length times net height gives the gross area. For example, 5 × 2.7 =
@@ -604,6 +608,8 @@ Public Class ctrRelazione_Wizard
                     ' count2 has already moved on, so the key numbers leave a gap.
                     If lng > 0 Then
                         colljPareti.Add(jp)
+                        pareteCorrente = jp
+                        areaDetrattaParete = 0
                         ' The door wall must match on both direction and row index. Two walls
                         ' facing the same way cannot both take the door.
                         If direz = dirPorta AndAlso gg = clGlobal.prog.Wizard.indiceParetePorta Then
@@ -742,18 +748,19 @@ Public Class ctrRelazione_Wizard
                                 jp.AreaLorda *= k
                             End If
 
-                            ' Net area is the AreaLorda of the last element in colljPareti minus
-                            ' the windows' total area. For example, 13.5 − 3 × 1.8 = 8.1. When the
+                            ' Net area is the wall's AreaLorda minus the total area of all its
+                            ' windows so far. For example, 13.5 − 3 × 1.8 = 8.1. When the
                             ' result is zero or negative, only one window's area is taken off and
                             ' NElementi is set to 1.
-                            Dim ared As Double = colljPareti.Item(colljPareti.Count - 1).AreaLorda - jp.AreaLorda
+                            Dim ared As Double = pareteCorrente.AreaLorda - areaDetrattaParete - jp.AreaLorda
                             If ared <= 0 Then
-                                ared = colljPareti.Item(colljPareti.Count - 1).AreaLorda - lng
+                                ared = pareteCorrente.AreaLorda - areaDetrattaParete - lng
                                 jp.NElementi = 1
                             End If
 
-                            colljPareti.Item(colljPareti.Count - 1).AreaNetta = ared
-                            colljPareti.Item(colljPareti.Count - 1).AreaDetratta = jp.AreaLorda
+                            areaDetrattaParete += jp.AreaLorda
+                            pareteCorrente.AreaNetta = ared
+                            pareteCorrente.AreaDetratta = areaDetrattaParete
 
                             jp.GUIDStrutturaAssociata = clGlobal.prog.Wizard.ID_Zona.ToString("0000") & "_" & _
                                 clGlobal.prog.Wizard.ID_Locale.ToString("0000") & "_" & _
@@ -763,6 +770,7 @@ Public Class ctrRelazione_Wizard
                             jp.Includi_Apportosolare = True
                             colljPareti.Add(jp)
 
+                            cp = cpParete
                             apporto = Nothing
                             ' Each window row starts its own shading group and Crono sequence.
                             GUID_Apporti = System.Guid.NewGuid.ToString
@@ -1095,7 +1103,7 @@ Public Class ctrRelazione_Wizard
 
             'Codice inserimento balcone  - Porta  -   20132002
 
-            If clGlobal.prog.Wizard.Wizard_struttureDisperdenti(clGlobal.prog.Wizard.indiceParetePorta).balcone Then
+            If clGlobal.prog.Wizard.indiceParetePorta > -1 AndAlso clGlobal.prog.Wizard.Wizard_struttureDisperdenti(clGlobal.prog.Wizard.indiceParetePorta).balcone Then
 
                 Dim distanzaDalSuolo As Object = clGlobal.prog.IstanzaProprieta.gb_Zone(1).HLorda - clGlobal.prog.Wizard.Porta_H
                 Dim d As Double = 0
@@ -1106,7 +1114,7 @@ Public Class ctrRelazione_Wizard
             End If
 
             'Codice inserimento ostruzione  - Porta  -   20132002
-            If clGlobal.prog.Wizard.Wizard_struttureDisperdenti(clGlobal.prog.Wizard.indiceParetePorta).ostruzione Then
+            If clGlobal.prog.Wizard.indiceParetePorta > -1 AndAlso clGlobal.prog.Wizard.Wizard_struttureDisperdenti(clGlobal.prog.Wizard.indiceParetePorta).ostruzione Then
                 Dim altezzaOstruzione As Double = clGlobal.prog.Wizard.Wizard_struttureDisperdenti(clGlobal.prog.Wizard.indiceParetePorta).altezza
                 Dim distanzaOstruzione As Double = clGlobal.prog.Wizard.Wizard_struttureDisperdenti(clGlobal.prog.Wizard.indiceParetePorta).distanza
                 ' Angle in degrees of the obstruction top seen from mid-door height: atan((altezza
@@ -1136,7 +1144,7 @@ Public Class ctrRelazione_Wizard
         End If
         ' The wall's direction text is mapped to an index through direzioneDaStringaAIndice. "-"
         ' or any unknown text counts as index 0.
-        If jp.Includi_Apportosolare AndAlso clGlobal.prog.Wizard.Balconi(direzioneDaStringaAIndice(colljPareti(IDsottraeAreaParete - 1).Direzione)) Then
+        If jp.Includi_Apportosolare AndAlso IDsottraeAreaParete <> -1 AndAlso clGlobal.prog.Wizard.indiceParetePorta > -1 AndAlso clGlobal.prog.Wizard.Balconi(direzioneDaStringaAIndice(colljPareti(IDsottraeAreaParete - 1).Direzione)) Then
             chiavePadre = System.Guid.NewGuid.ToString
             apportoSolareCrono = 0
             apporto = Nothing
@@ -1146,7 +1154,8 @@ Public Class ctrRelazione_Wizard
                 agg = collAgg.FindByDesc(String.Format("Balcone porta {0}", colljPareti(IDsottraeAreaParete - 1).Direzione))
                 apporto.IDLocale = clGlobal.prog.Wizard.ID_Locale
                 apporto.IDZona = clGlobal.prog.Wizard.ID_Zona
-                apporto.Crono = 1
+                apportoSolareCrono += 1
+                apporto.Crono = apportoSolareCrono
                 apporto.GUIDApporti = chiavePadre
                 apporto.IDStruttura = cp.Id
                 apporto.descrizione = agg.descrizione '20132002
@@ -1807,7 +1816,9 @@ Public Class ctrRelazione_Wizard
     ''' Draws a one-pixel grey line across the top of the button bar.
     ''' </summary>
     Private Sub tblPulsanti_Paint(sender As Object, e As PaintEventArgs) Handles tblPulsanti.Paint
-        e.Graphics.DrawLine(New Drawing.Pen(Color.FromArgb(181, 181, 181)), 0, 0, tblPulsanti.Width - 1, 0)
+        Using p As New Drawing.Pen(Color.FromArgb(181, 181, 181))
+            e.Graphics.DrawLine(p, 0, 0, tblPulsanti.Width - 1, 0)
+        End Using
     End Sub
 
 
