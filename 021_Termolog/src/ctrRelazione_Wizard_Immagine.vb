@@ -72,19 +72,21 @@ Public Class ctrRelazione_Wizard_Immagine
             tempImage = TERMOLOG.Strumenti.Immagini.RicampionamentoImmagineNew(Immagine, pctCopertina.Width, False, "")
         End If
         If tempImage <> "" Then
-            ' This removes the file named by prog.Immagine, which Crea sets, not the name held in
-            ' pImmagineCopertinaCorrente.
-            If IO.File.Exists(IO.Path.Combine(folderTemp, prog.Immagine)) = True Then
-                IO.File.Delete(IO.Path.Combine(folderTemp, prog.Immagine))
+            ' This removes the previously picked file held in pImmagineCopertinaCorrente, unless it is
+            ' the one referenced by prog.Immagine or prog.Wizard.FileImmagine.
+            If String.IsNullOrEmpty(pImmagineCopertinaCorrente) = False AndAlso pImmagineCopertinaCorrente <> prog.Immagine AndAlso pImmagineCopertinaCorrente <> prog.Wizard.FileImmagine Then
+                If IO.File.Exists(IO.Path.Combine(folderTemp, pImmagineCopertinaCorrente)) = True Then
+                    IO.File.Delete(IO.Path.Combine(folderTemp, pImmagineCopertinaCorrente))
+                End If
             End If
             ' The resampled copy is stored under the picked file's own name, so only that name is
             ' kept, resolved against folderTemp; a later pick with the same name overwrites it.
             FileCopy(tempImage, IO.Path.Combine(folderTemp, IO.Path.GetFileName(Immagine)))
             pImmagineCopertinaCorrente = IO.Path.GetFileName(Immagine)
             Immagine_Aggiorna()
+            ' Set only when a file is picked and resampled.
+            Modificato = True
         End If
-        ' Set even when no file is picked or resampling returns an empty path.
-        Modificato = True
     End Sub
     Private Sub Immagine_Elimina()
         On Error Resume Next
@@ -102,8 +104,8 @@ Public Class ctrRelazione_Wizard_Immagine
     End Sub
 
     Private Sub pctCopertina_MouseUp(sender As Object, e As MouseEventArgs) Handles pctCopertina.MouseUp
-        ' A release below and right of the link's top-left corner clears the picture.
-        If e.X > llElimina.Left And e.Y > llElimina.Top Then
+        ' A release below and right of the link's top-left corner clears the picture while the link is shown.
+        If llElimina.Visible AndAlso e.X > llElimina.Left AndAlso e.Y > llElimina.Top Then
             Immagine_Elimina()
         End If
     End Sub
