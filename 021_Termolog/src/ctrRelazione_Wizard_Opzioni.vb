@@ -87,9 +87,12 @@ Public Class ctrRelazione_Wizard_Opzioni
             Dim filemod = New IO.StreamWriter(nfile)
             Dim xtw = New Xml.XmlTextWriter(filemod)
 
-            prog.Wizard.WriteXml(xtw)
-            xtw.Close()
-            filemod.Close()
+            Try
+                prog.Wizard.WriteXml(xtw)
+            Finally
+                xtw.Close()
+                filemod.Close()
+            End Try
 
         End If
 
@@ -134,7 +137,7 @@ Public Class ctrRelazione_Wizard_Opzioni
                     chkHCentralizzato.Enabled = False
                 Else
                     chkHPresente.Enabled = True
-                    chkHCentralizzato.Enabled = True
+                    chkHCentralizzato.Enabled = chkHPresente.Checked
                 End If
 
             Case sender Is chkWNonCollegato
@@ -145,7 +148,7 @@ Public Class ctrRelazione_Wizard_Opzioni
                     chkWObbligoServ.Enabled = False
                 Else
                     chkWPresente.Enabled = True
-                    chkWCentralizzato.Enabled = True
+                    chkWCentralizzato.Enabled = chkWPresente.Checked
                     chkWObbligoServ.Enabled = True
                 End If
 
@@ -156,7 +159,7 @@ Public Class ctrRelazione_Wizard_Opzioni
                     chkCCentralizzato.Enabled = False
                 Else
                     chkRaffPresente.Enabled = True
-                    chkCCentralizzato.Enabled = True
+                    chkCCentralizzato.Enabled = chkRaffPresente.Checked
                 End If
 
         End Select
