@@ -53,7 +53,7 @@ Public Class ctrRelazione_Wizard_PontiTermici
                     chkHCentralizzato.Enabled = False
                 Else
                     chkHPresente.Enabled = True
-                    chkHCentralizzato.Enabled = True
+                    chkHCentralizzato.Enabled = chkHPresente.Checked
                 End If
             Case sender Is chkWNonCollegato
                 If chkWNonCollegato.Checked Then
@@ -62,7 +62,7 @@ Public Class ctrRelazione_Wizard_PontiTermici
                     chkWObbligoServ.Enabled = False
                 Else
                     chkWPresente.Enabled = True
-                    chkWCentralizzato.Enabled = True
+                    chkWCentralizzato.Enabled = chkWPresente.Checked
                     chkWObbligoServ.Enabled = True
                 End If
             Case sender Is chkCNonCollegato
@@ -71,7 +71,7 @@ Public Class ctrRelazione_Wizard_PontiTermici
                     chkCCentralizzato.Enabled = False
                 Else
                     chkRaffPresente.Enabled = True
-                    chkCCentralizzato.Enabled = True
+                    chkCCentralizzato.Enabled = chkRaffPresente.Checked
                 End If
         End Select
     End Sub
