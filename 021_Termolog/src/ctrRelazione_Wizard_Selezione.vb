@@ -38,7 +38,7 @@ Public Class ctrRelazione_Wizard_Selezione
         Me.Label1.BackColor = Color.FromArgb(250, 250, 250)
 
         ' The designer gives every button the same image, so each gets its own here.
-        Me.btnAppartamento.Image = My.Resources.appartamento_on1
+        Me.btnAppartamento.Image = My.Resources.appartamento_off
         Me.btnNegozio.Image = My.Resources.negozio_off
         Me.btnUfficio.Image = My.Resources.ufficio_off
         Me.btnLaboratorio.Image = My.Resources.laboratorio_off
