@@ -324,53 +324,53 @@ Partial Public Class ctrRelazione_Wizard_Strutture
     ''' Each U box drives its Y box as half of U, overwriting whatever Y held.
     ''' </summary>
     Private Sub txtPareti_U_Esterno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPareti_U_Esterno.TextChanged
-        txtPareti_Y_Esterno.Text = CalcolaY(CDbl(txtPareti_U_Esterno.Text), 0.5)
+        If IsNumeric(txtPareti_U_Esterno.Text) Then txtPareti_Y_Esterno.Text = CalcolaY(CDbl(txtPareti_U_Esterno.Text), 0.5)
     End Sub
     Private Sub txtPareti_U_Vano1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPareti_U_Vano1.TextChanged
-        txtPareti_Y_Vano1.Text = CalcolaY(CDbl(txtPareti_U_Vano1.Text), 0.5)
+        If IsNumeric(txtPareti_U_Vano1.Text) Then txtPareti_Y_Vano1.Text = CalcolaY(CDbl(txtPareti_U_Vano1.Text), 0.5)
     End Sub
     Private Sub txtPareti_U_Vano2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPareti_U_Vano2.TextChanged
-        txtPareti_Y_Vano2.Text = CalcolaY(CDbl(txtPareti_U_Vano2.Text), 0.5)
+        If IsNumeric(txtPareti_U_Vano2.Text) Then txtPareti_Y_Vano2.Text = CalcolaY(CDbl(txtPareti_U_Vano2.Text), 0.5)
     End Sub
     Private Sub txtPareti_U_Vano2_TextChanged2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPareti_U_EC.TextChanged
-        txtPareti_Y_EC.Text = CalcolaY(CDbl(txtPareti_U_EC.Text), 0.5)
+        If IsNumeric(txtPareti_U_EC.Text) Then txtPareti_Y_EC.Text = CalcolaY(CDbl(txtPareti_U_EC.Text), 0.5)
     End Sub
 
     Private Sub txtSoffitto_U_Esterno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSoffitto_U_Esterno.TextChanged
-        txtSoffitto_Y_Esterno.Text = CalcolaY(CDbl(txtSoffitto_U_Esterno.Text), 0.5)
+        If IsNumeric(txtSoffitto_U_Esterno.Text) Then txtSoffitto_Y_Esterno.Text = CalcolaY(CDbl(txtSoffitto_U_Esterno.Text), 0.5)
     End Sub
     Private Sub txtSoffitto_U_Sottotetto_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSoffitto_U_Sottotetto.TextChanged
-        txtSoffitto_Y_SottoTetto.Text = CalcolaY(CDbl(txtSoffitto_U_Sottotetto.Text), 0.5)
+        If IsNumeric(txtSoffitto_U_Sottotetto.Text) Then txtSoffitto_Y_SottoTetto.Text = CalcolaY(CDbl(txtSoffitto_U_Sottotetto.Text), 0.5)
     End Sub
 
     Private Sub txtSoffitto_U_Sottotetto_TextChanged_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSoffitto_U_interno.TextChanged
-        txtSoffitto_Y_interno.Text = CalcolaY(CDbl(txtSoffitto_U_interno.Text), 0.5)
+        If IsNumeric(txtSoffitto_U_interno.Text) Then txtSoffitto_Y_interno.Text = CalcolaY(CDbl(txtSoffitto_U_interno.Text), 0.5)
     End Sub
 
     Private Sub txtSoffitto_U_Sottotetto_TextChanged_3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPavimento_U_interno.TextChanged
-        txtPavimento_Y_interno.Text = CalcolaY(CDbl(txtPavimento_U_interno.Text), 0.5)
+        If IsNumeric(txtPavimento_U_interno.Text) Then txtPavimento_Y_interno.Text = CalcolaY(CDbl(txtPavimento_U_interno.Text), 0.5)
     End Sub
 
 
     Private Sub txtPavimento_U_Esterno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPavimento_U_Esterno.TextChanged
-        txtPavimento_Y_Esterno.Text = CalcolaY(CDbl(txtPavimento_U_Esterno.Text), 0.5)
+        If IsNumeric(txtPavimento_U_Esterno.Text) Then txtPavimento_Y_Esterno.Text = CalcolaY(CDbl(txtPavimento_U_Esterno.Text), 0.5)
     End Sub
     Private Sub txtPavimento_U_Terreno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPavimento_U_Terreno.TextChanged
-        txtPavimento_Y_Terreno.Text = CalcolaY(CDbl(txtPavimento_U_Terreno.Text), 0.5)
+        If IsNumeric(txtPavimento_U_Terreno.Text) Then txtPavimento_Y_Terreno.Text = CalcolaY(CDbl(txtPavimento_U_Terreno.Text), 0.5)
     End Sub
     Private Sub txtPavimento_U_Cantina_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPavimento_U_Cantina.TextChanged
-        txtPavimento_Y_Cantina.Text = CalcolaY(CDbl(txtPavimento_U_Cantina.Text), 0.5)
+        If IsNumeric(txtPavimento_U_Cantina.Text) Then txtPavimento_Y_Cantina.Text = CalcolaY(CDbl(txtPavimento_U_Cantina.Text), 0.5)
     End Sub
 
     Private Sub txtPavimento_U_Garage_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPavimento_U_Garage.TextChanged
-        txtPavimento_Y_Garage.Text = CalcolaY(CDbl(txtPavimento_U_Garage.Text), 0.5)
+        If IsNumeric(txtPavimento_U_Garage.Text) Then txtPavimento_Y_Garage.Text = CalcolaY(CDbl(txtPavimento_U_Garage.Text), 0.5)
     End Sub
     ''' <summary>
     ''' The door's Y follows txtPorta_U only through this handler; no thickness or material handler
     ''' covers the door.
     ''' </summary>
     Private Sub txtPavimento_U_Garage_TextChanged_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPorta_U.TextChanged
-        txtPorta_Y.Text = CalcolaY(CDbl(txtPorta_U.Text), 0.5)
+        If IsNumeric(txtPorta_U.Text) Then txtPorta_Y.Text = CalcolaY(CDbl(txtPorta_U.Text), 0.5)
     End Sub
     ''' <summary>
     ''' Returns U scaled by f. Every caller passes 0.5, so U = 1,4 gives 0,7.
