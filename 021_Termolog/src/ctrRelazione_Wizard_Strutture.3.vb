@@ -161,6 +161,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
         ' the walls toward unheated spaces and the door. The first failure in that order decides
         ' which field gets focus.
         If Me.txtPareti_U_Vano1.Enabled = True Then
+            u = 0
             u = Me.txtPareti_U_Vano1.Text
             x = Me.txtPareti_Y_Vano1.Text
 
@@ -176,6 +177,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
 
 
         If Me.txtPareti_U_Vano2.Enabled = True Then
+            u = 0
             u = Me.txtPareti_U_Vano2.Text
             x = Me.txtPareti_Y_Vano2.Text
 
@@ -192,7 +194,9 @@ Partial Public Class ctrRelazione_Wizard_Strutture
         'verifiche soffitti
 
         If Me.txtSoffitto_U_Esterno.Enabled = True Then
+            u = 0
             u = Me.txtSoffitto_U_Esterno.Text
+            x = 0
             x = Me.txtSoffitto_Y_Esterno.Text
 
             If u = 0 Then
@@ -216,6 +220,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
         End If
 
         If Me.txtSoffitto_U_Sottotetto.Enabled = True Then
+            u = 0
             u = Me.txtSoffitto_U_Sottotetto.Text
             x = Me.txtSoffitto_Y_SottoTetto.Text
 
@@ -230,7 +235,9 @@ Partial Public Class ctrRelazione_Wizard_Strutture
         End If
         'Pavimenti
         If Me.txtPavimento_U_Esterno.Enabled = True Then
+            u = 0
             u = Me.txtPavimento_U_Esterno.Text
+            x = 0
             x = Me.txtPavimento_Y_Esterno.Text
 
             If u = 0 Then
@@ -253,6 +260,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             End If
         End If
         If Me.txtPavimento_U_Garage.Enabled = True Then
+            u = 0
             u = Me.txtPavimento_U_Garage.Text
             x = Me.txtPavimento_Y_Garage.Text
 
@@ -266,6 +274,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             End If
         End If
         If Me.txtPavimento_U_Cantina.Enabled = True Then
+            u = 0
             u = Me.txtPavimento_U_Cantina.Text
             x = Me.txtPavimento_Y_Cantina.Text
 
@@ -279,6 +288,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             End If
         End If
         If Me.txtPavimento_U_Terreno.Enabled = True Then
+            u = 0
             u = Me.txtPavimento_U_Terreno.Text
             x = Me.txtPavimento_Y_Terreno.Text
 
@@ -292,6 +302,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             End If
         End If
         If Me.txtPavimento_U_interno.Enabled = True Then
+            u = 0
             u = Me.txtPavimento_U_interno.Text
             x = Me.txtPavimento_Y_interno.Text
 
@@ -307,6 +318,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
 
         'soffitto
         If Me.txtSoffitto_U_interno.Enabled = True Then
+            u = 0
             u = Me.txtSoffitto_U_interno.Text
             x = Me.txtSoffitto_Y_interno.Text
 
@@ -324,6 +336,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
         'Pareti confinanti non climatizzati
         If Me.txtPareti_U_EC.Enabled = True Then
 
+            u = 0
             u = Me.txtPareti_U_EC.Text
             x = Me.txtPareti_Y_EC.Text
 
@@ -339,6 +352,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
 
         'Porta
         If Me.txtPorta_U.Enabled = True Then
+            u = 0
             u = Me.txtPorta_U.Text
             x = Me.txtPorta_Y.Text
 
