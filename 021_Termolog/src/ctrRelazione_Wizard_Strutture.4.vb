@@ -70,8 +70,8 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             ClGlobal.prog.Wizard.Tipo_Struttura(2) = cmbSoffitto_Tipo_Esterno.SelectedIndex
             ClGlobal.prog.Wizard.SottoTipo_Struttura(2) = cmbSoffitto_Esterno.SelectedIndex
             ClGlobal.prog.Wizard.Spessore_Struttura(2) = NumericUpDown_Soffitto_Esterno.Value
-            ClGlobal.prog.Wizard.U_Struttura(2) = txtSoffitto_Y_Esterno.Text
-            ClGlobal.prog.Wizard.Y_Struttura(2) = txtPareti_Y_Vano1.Text
+            ClGlobal.prog.Wizard.U_Struttura(2) = txtSoffitto_U_Esterno.Text
+            ClGlobal.prog.Wizard.Y_Struttura(2) = txtSoffitto_Y_Esterno.Text
             ClGlobal.prog.Wizard.Nome_Struttura(2) = cmbSoffitto_Esterno.Text
         End If
 
