@@ -89,7 +89,7 @@ Partial Public Class ctrRelazione_Wizard_Strutture
             s.DisperdeVerso = "Zona non riscaldata"
             s.Anno_Struttura = ClGlobal.prog.AnnoCostruzione
             s.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.PARETE
-            s.ValoreRicavatoDa = "UNITR 22552:2024"
+            s.ValoreRicavatoDa = "UNITR 11552:2014"
             s.Capacita = 50
             s.Colore = ClGlobal.prog.Wizard.ColoreFinitura
             s.writeOnDB(ClGlobal.File_DB, False, False, Nothing)
