@@ -130,6 +130,8 @@ Public Class ctrRelazione_Wizard_ZNC
         If Not Controlla_Coppia(txtPareti_Vano1_H, chkPareti_Vano1) Then Return False
         If Not Controlla_Coppia(txtPareti_Vano2_H, chkPareti_Vano2) Then Return False
         If Not Controlla_Coppia(txtPareti_EC_H, chkPareti_EC) Then Return False
+        If Not Controlla_Numero(txtPorta_L) Then Return False
+        If Not Controlla_Numero(txtPorta_H) Then Return False
 
         ' A door toward the stairwell requires the stairwell wall row to be checked.
         If cmbPorta.SelectedIndex = 1 Then
@@ -144,6 +146,16 @@ Public Class ctrRelazione_Wizard_ZNC
             End If
         End If
         Return True
+    End Function
+
+    Private Function Controlla_Numero(txt As TextBox) As Boolean
+        If IsNumeric(txt.Text) Then Return True
+        Using MsgBox As New LogicalMsgBox(My.Resources.Valore_non_accettabile, 0)
+            MsgBox.SoloOk()
+            MsgBox.ShowDialog(Me)
+        End Using
+        txt.Focus()
+        Return False
     End Function
 
     Private Function Controlla_Coppia(txt As TextBox, chk As DevComponents.DotNetBar.Controls.CheckBoxX) As Boolean
@@ -342,10 +354,10 @@ Public Class ctrRelazione_Wizard_ZNC
 
     Private Sub txtPareti_Vano1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtSoff_SottoTetto.KeyPress, txtSoff_Esterno.KeyPress, txtPav_Terreno.KeyPress, txtPav_Cantina.KeyPress, txtPav_Garage.KeyPress, txtPav_Esterno.KeyPress, txtPareti_Vano2_L.KeyPress, txtPareti_Vano1_L.KeyPress, txtSoff_interno_P.KeyPress, txtSoff_interno.KeyPress, txtPav_interno_P.KeyPress, txtPav_interno.KeyPress, txtPareti_EC_L.KeyPress, txtPareti_EC_H.KeyPress, txtSoff_SottoTetto_P.KeyPress, txtSoff_Esterno_P.KeyPress, txtPav_Terreno_P.KeyPress, txtPav_Cantina_P.KeyPress, txtPav_Garage_P.KeyPress, txtPav_Esterno_P.KeyPress, txtPareti_Vano1_H.KeyPress, txtPareti_Vano2_H.KeyPress, txtPorta_L.KeyPress, txtPorta_H.KeyPress
         Modificato = True
-        ' A typed point is turned into a comma before the filter runs. The filter then checks the
+        ' A typed point is turned into the trimmed Programma.Sep_Dec before the filter runs. The filter then checks the
         ' key against the trimmed Programma.Sep_Dec, and a True result drops the key. Modificato
         ' is set even for keys that end up rejected.
-        If e.KeyChar = "." Then e.KeyChar = ","c
+        If e.KeyChar = "." Then e.KeyChar = CChar(Trim(Programma.Sep_Dec))
         e.Handled = Decimali.txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Programma.Sep_Dec)))
     End Sub
 
