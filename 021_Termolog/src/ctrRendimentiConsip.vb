@@ -219,7 +219,8 @@ Public Class ctrRendimentiConsip
     Private Function ControllaRendimento() As Boolean
         On Error Resume Next
         For g As Integer = 1 To Grid_Autonomo.RowCount
-            Dim rend As Double = CDbl(Grid_Autonomo(g, E_COLONNA_AUT.GENERAZIONE).CellValue)
+            Dim rend As Double = -1
+            If IsNumeric(Grid_Autonomo(g, E_COLONNA_AUT.GENERAZIONE).CellValue) Then rend = CDbl(Grid_Autonomo(g, E_COLONNA_AUT.GENERAZIONE).CellValue)
             ' Both bounds are inclusive, so 0 and 1.5 pass. The check stops at the first
             ' out-of-range row.
             If rend < 0 OrElse rend > 1.5 Then
