@@ -46,6 +46,7 @@ Public Class ctrRisultati15459
         If Not pScenarioSelezionatoDallUtente Is Nothing Then
             ' The file exists only after HTML_CreaConfronto_15459 has written it for this GUID.
             Dim tmpFile As String = NomeHTML_Scenario(pScenarioSelezionatoDallUtente.GUID)
+            WebBrowser1.Visible = True
             If System.IO.File.Exists(tmpFile) Then
                 WebBrowser1.Navigate(tmpFile, False)
             Else
@@ -142,7 +143,7 @@ Public Class ctrRisultati15459
 
                 ' ii is the zero-based position in enumeration order. The Navigating handler
                 ' raises it unchanged as the CalcolaScenario index.
-                fileWriter.WriteLine("<a href='#SCENARIO|" & ii & "'>" & System.Net.WebUtility.HtmlEncode(s.Descrizione) & "<a/>")
+                fileWriter.WriteLine("<a href='#SCENARIO|" & ii & "'>" & System.Net.WebUtility.HtmlEncode(s.Descrizione) & "</a>")
 
                 fileWriter.WriteLine(HTML_ElementoLista_Close)
                 ii += 1
@@ -219,8 +220,13 @@ Public Class ctrRisultati15459
         Call HTML_Apritr(fileWriter, pColoreRiga)
 
         ' The limit counts characters of text that is already encoded or marked up. A 31-character
-        ' label keeps 29 characters plus "..".
-        If parametro.Length > 30 Then parametro = parametro.Substring(0, 29) & ".."
+        ' label keeps 29 characters plus "..", or fewer so that no entity is split.
+        If parametro.Length > 30 Then
+            Dim taglio As Integer = 29
+            Dim amp As Integer = parametro.LastIndexOf("&", taglio - 1)
+            If amp >= 0 AndAlso parametro.IndexOf(";", amp) >= taglio Then taglio = amp
+            parametro = parametro.Substring(0, taglio) & ".."
+        End If
 
         fileWriter.WriteLine("<td " & IIf(chiudi, rigaSottoSinistraDestraSCURA, rigaSinistraDestraSCURA_rigaSotto) & _
                              " width='200px' align='left'>&nbsp" & parametro & "</td> ")
