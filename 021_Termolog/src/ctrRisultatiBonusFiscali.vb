@@ -418,7 +418,6 @@ Public Class ctrRisultatiBonusFiscali
 
         HTML_RESETColoreRiga()
 
-        HTML_coloreRiga()
         HTML_ScriviIntestazioneEdificio(fileWriter, "Destinazione d’uso", clDati.CLASSIFICAZIONE_Da_Enum_a_String_SoloCodice(vd.DatiInput.Classificazione))
         HTML_ScriviRigaEdificio_SINO(fileWriter, "Adibito ad uso residenziale", vd.DatiInput.Residenziale)
         HTML_ScriviRigaEdificio_SINO(fileWriter, "L’edificio è situato in zona A o in zona B", vd.DatiInput.ZonaAB)
