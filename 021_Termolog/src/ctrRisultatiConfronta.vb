@@ -201,6 +201,7 @@ Public Class ctrRisultatiConfronta
         Dim visibili As Boolean
         Dim i As Integer
         If pScenari.Count > 0 Then
+            visibili = True
 
             ' i counts every scenario, hidden ones included, so each item's Tag is its position in
             ' pScenari, not its row in the list. CalcolaScenario receives that position. Dropping
