@@ -436,13 +436,13 @@ Public Class ctrRisultatiConfronta
         Dim pFileHTML_CONFRONTA_SCENARI_IT = String.Format(pFileHTML_CONFRONTA_SCENARI, pScenarioSelezionatoDallUtente.GUID)
 
         HTML_ScriviIntestazione(fileWriter, pFileHTML_CONFRONTA_SCENARI_IT, _
-                                            ("Riassunto dei risultati del confronto fra lo 'Stato di fatto' e lo scenario '" & pScenarioSelezionatoDallUtente.Descrizione & "'").ToUpper, Path.GetFileName(Strumenti.Programma.PathRelXCorrente), "", "")
+                                            ("Riassunto dei risultati del confronto fra lo 'Stato di fatto' e lo scenario '" & System.Net.WebUtility.HtmlEncode(pScenarioSelezionatoDallUtente.Descrizione) & "'").ToUpper, Path.GetFileName(Strumenti.Programma.PathRelXCorrente), "", "")
 
         ' Now().ToString follows the current culture, so the date format depends on the machine.
         fileWriter.WriteLine("<p style='font-size:10px;'><i>calcolo effettuato il " & Now().ToString & "</i></p>")
 
         'INIZIO Titolo della pagina: parametri
-        HTML_Titolo(fileWriter, ui & ": " & pScenarioSelezionatoDallUtente.Descrizione, pScenarioSelezionatoDallUtente.Note, "930px")
+        HTML_Titolo(fileWriter, ui & ": " & System.Net.WebUtility.HtmlEncode(pScenarioSelezionatoDallUtente.Descrizione), System.Net.WebUtility.HtmlEncode(pScenarioSelezionatoDallUtente.Note), "930px")
 
         ' The image comparison is left out for hourly calculation and for diagnosi.
         If Not calcoloOrario And Not diagnosi Then

@@ -163,7 +163,7 @@ Public Class ctrRisultatiEcoBonus
                 ' The link index counts only the scenarios that are listed. Entries with
                 ' PrecalcolatoPerVAN are skipped without advancing it, so the index is not the
                 ' position in pScenari when such entries exist.
-                fWriter.WriteLine("<a href='#SCENARIO|" & index & "'>" & pScenario.Descrizione & "</a>")
+                fWriter.WriteLine("<a href='#SCENARIO|" & index & "'>" & System.Net.WebUtility.HtmlEncode(pScenario.Descrizione) & "</a>")
                 fWriter.WriteLine(ControlliStringhe.HTML_ElementoLista_Close)
 
                 index += 1
@@ -201,7 +201,7 @@ Public Class ctrRisultatiEcoBonus
         Dim NomeFileHTML As String
         Dim Intestazione As String
         NomeFileHTML = String.Format(pFileHTML_ECOBONUS_SCENARI, pScenarioSelezionatoDallUtente.GUID)
-        Intestazione = "Riassunto dei risultati del confronto fra lo 'Stato di fatto' e lo scenario '" & pScenarioSelezionatoDallUtente.Descrizione & "'<br />per valutare le opportunità fiscali previste dall'ecobonus"
+        Intestazione = "Riassunto dei risultati del confronto fra lo 'Stato di fatto' e lo scenario '" & System.Net.WebUtility.HtmlEncode(pScenarioSelezionatoDallUtente.Descrizione) & "'<br />per valutare le opportunità fiscali previste dall'ecobonus"
 
         ' fWriter starts as Nothing, so every later write depends on this call leaving it open. If
         ' it stays Nothing, each write fails silently under On Error Resume Next and no page is
@@ -210,7 +210,7 @@ Public Class ctrRisultatiEcoBonus
 
         fWriter.WriteLine($"<p style='font-size:10px;'><i>calcolo effettuato il {Now.ToString}</i></p>")
 
-        HTML_Titolo(fWriter, ui & ": " & pScenarioSelezionatoDallUtente.Descrizione, pScenarioSelezionatoDallUtente.Note, "930px")
+        HTML_Titolo(fWriter, ui & ": " & System.Net.WebUtility.HtmlEncode(pScenarioSelezionatoDallUtente.Descrizione), System.Net.WebUtility.HtmlEncode(pScenarioSelezionatoDallUtente.Note), "930px")
         HTML_RigaDiTestoLibero(fWriter, {"Il limite massimo di spesa ammissibile per interventi di tipo a) e b) indicati nella legge di bilancio 2019 è di 40.000 € moltiplicato per il numero",
                                "delle unità immobiliari che compongono l’edificio."})
         HTML_RigaVuota(fWriter, 1)
