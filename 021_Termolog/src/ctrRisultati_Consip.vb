@@ -45,8 +45,8 @@ Public Class ctrRisultati_Consip
 
 	End Sub
 	Public Sub Carica_Ultimo_Calcolo_Effettuato()
-		' With no cached file the table is rebuilt, and Grid_Salva then writes the file, so the
-		' load below reads what was just built.
+		' With no cached file the table is rebuilt, and Grid_Salva then writes the file when the
+		' build succeeds, so the load below reads what was just built.
 		If Not IO.File.Exists(Me.fileRisultati_Griglia_XML) Then
 			Call Me.MostraRisultatiConsip()
 		End If
@@ -56,12 +56,12 @@ Public Class ctrRisultati_Consip
 			' The file is written with SaveBinary, so it has to be read back with LoadBinary
 			' despite its .xml extension.
 			Me.GridConsip.Model = Syncfusion.Windows.Forms.Grid.GridModel.LoadBinary(Me.fileRisultati_Griglia_XML)
-			Me.GridConsip.EndUpdate(True)
 			Me.GridConsip.Refresh()
 
 		Catch ex As Exception
 			Strumenti.LogWriter.Log.WriteException(ex)
 		Finally
+			Me.GridConsip.EndUpdate(True)
 			Me.Cursor = System.Windows.Forms.Cursors.Default
 		End Try
 
@@ -83,7 +83,9 @@ Public Class ctrRisultati_Consip
 		On Error Resume Next
 		initForm()
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+		Err.Clear()
 		Me.Grid_RisultatiConsip.CreazioneTabelle()
+		Dim tabelleCreate As Boolean = (Err.Number = 0)
 		GridConsip.AutoScrolling = ScrollBars.None
 		GridConsip.HScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
 		GridConsip.VScrollBehavior = Syncfusion.Windows.Forms.Grid.GridScrollbarMode.Disabled
@@ -91,7 +93,7 @@ Public Class ctrRisultati_Consip
 		GridConsip.VScroll = False
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 		' Saving last caches the table just built for Carica_Ultimo_Calcolo_Effettuato.
-		Grid_Salva()
+		If tabelleCreate Then Grid_Salva()
 	End Sub
 
 	Public Sub Esporta_Grid()
