@@ -188,9 +188,9 @@ Partial Public Class ctrRisultati_Diagramma
                 Case Else
                     ' Temperatures and air mass are not multiplied by pC, since their unit column
                     ' is fixed to °C and kg. Only the Qh,risc,nd load uses pC and pUM.
-                    griglia(c, i).Text = (sol.OUT_H.Teta_int_ext(i - 3)).ToString(cForma)
-                    griglia(c + 1, i).Text = (sol.OUT_H.Teta_in_re(i - 3)).ToString(cForma)
-                    griglia(c + 2, i).Text = (sol.OUT_H.Teta_out_re(i - 3)).ToString(cForma)
+                    griglia(c, i).Text = (sol.OUT_H.Teta_int_ext(i - 3)).ToString("#,##0.00")
+                    griglia(c + 1, i).Text = (sol.OUT_H.Teta_in_re(i - 3)).ToString("#,##0.00")
+                    griglia(c + 2, i).Text = (sol.OUT_H.Teta_out_re(i - 3)).ToString("#,##0.00")
                     griglia(c + 4, i).Text = (sol.OUT_H.Massa_aria(i - 3)).ToString(cForma)
                     griglia(c + 5, i).Text = (pC * sol.OUT_H.Qh_risc_nd(i - 3)).ToString(cForma)
                     griglia.ColStyles(i).CellType = "Static"
@@ -410,7 +410,7 @@ Partial Public Class ctrRisultati_Diagramma
     End Sub
 
     ''' <summary>
-    ''' Hot-water counterpart of Risultati_Generazione_H. It reads outW and adds nine rows per
+    ''' Hot-water counterpart of Risultati_Generazione_H. It reads outW and adds ten rows per
     ''' generator.
     ''' </summary>
     Private Sub Risultati_Generazione_W(ByVal griglia As Syncfusion.Windows.Forms.Grid.GridControl, ByVal numZona As Integer, ByVal guidsi As String, ByVal guidct As String)
@@ -427,7 +427,7 @@ Partial Public Class ctrRisultati_Diagramma
         Dim central As Archivi.cl_CentraleTermica = Impianto.CentraliTermiche.Find(guidct)
         For Each gen As Archivi.clGeneratore_Calcolo_2013 In central.generatori_CALCOLO
             With griglia
-                .RowCount = .RowCount + 9
+                .RowCount = .RowCount + 10
             End With
             Dim genela As Archivi.clGeneratore_DB = central.generatori_DB.FindById(gen.ID_DB)
             Dim gener As Archivi.clGeneratoreBase_XML = central.generatori_XML.FindByGUID_XML(genela.GUID_XML)
@@ -512,6 +512,7 @@ Partial Public Class ctrRisultati_Diagramma
 
             griglia.CoveredRanges.Add(Syncfusion.Windows.Forms.Grid.GridRangeInfo.Cells(c + 3, 1, c + 3, 14))
             griglia.RowHeights(c + 3) = 10
+            c = c + 5
         Next
     End Sub
 End Class
