@@ -30,7 +30,7 @@ Partial Public Class ctrRisultati_Diagramma
         On Error Resume Next
         initGrid_Generazione(griglia)
 
-        ' Clears previous content. Each generator then adds 9 rows.
+        ' Clears previous content. Each generator then extends it to the last row of its block.
         griglia.RowCount = 1
 
         Dim _eCosa As Archivi.clGlobal.E_COSA_CALCOLO
@@ -54,7 +54,7 @@ Partial Public Class ctrRisultati_Diagramma
 
             'Intestazione mese
             With griglia
-                .RowCount += 9
+                .RowCount = Riga + 9
                 griglia(Riga, 1).Text = My.Resources.GENERAZIONE
                 griglia(Riga, 1).Font.Bold = True
                 griglia(Riga, 1).TextColor = Color.Black
@@ -122,6 +122,7 @@ Partial Public Class ctrRisultati_Diagramma
                 'caselle unite
                 .CoveredRanges.Add(GridRangeInfo.Cells(Riga + 3, 1, Riga + 3, 14))
                 .RowHeights(Riga + 3) = 10
+                Riga += 5
             End With
         Next
 
@@ -249,9 +250,9 @@ Partial Public Class ctrRisultati_Diagramma
         Call initGrid_Colonne()
 
         Dim LastRow As Integer = 0
-        ' Scans upward from RowCount - 1 while column 1 is empty, so LastRow ends at the first row
-        ' of the trailing empty run. Row RowCount itself is never examined.
-        For iRow = gridcontrol1.RowCount - 1 To 1 Step -1
+        ' Scans upward from RowCount while column 1 is empty, so LastRow ends at the first row
+        ' of the trailing empty run.
+        For iRow = gridcontrol1.RowCount To 1 Step -1
             If gridcontrol1.Item(iRow, 1).Text = "" Then
                 LastRow = iRow
             Else
@@ -261,7 +262,7 @@ Partial Public Class ctrRisultati_Diagramma
 
         'PER la rimozione delle righe in eccesso :/
         If LastRow > 0 Then
-            ' Example: RowCount 30, rows 25 to 29 empty and row 24 filled gives LastRow 25 and
+            ' Example: RowCount 29, rows 25 to 29 empty and row 24 filled gives LastRow 25 and
             ' RowCount 24. Spacer rows at the end are dropped too, since their column 1 is empty.
             gridcontrol1.RowCount = LastRow - 1
         End If
