@@ -403,7 +403,7 @@ Partial Public Class ctrRisultati_Diagramma
                     griglia(rG + 3, c).Text = (ziIDX.outINV.risultatiH.Qsol_e(c - 3) * Me.pC).ToString(cForma)
                     griglia(rG + 4, c).Text = (ziIDX.outINV.risultatiH.Qgn(c - 3) * Me.pC).ToString(cForma)
                     griglia(rG + 5, c).Text = ((ziIDX.outINV.risultatiH.Qd(c - 3) + ziIDX.outINV.risultatiH.Qg(c - 3) + ziIDX.outINV.risultatiH.Qu(c - 3) + ziIDX.outINV.risultatiH.Qa(c - 3)) * Me.pC).ToString(cForma)
-                    griglia(rG + 6, c).Text = (ziIDX.outINV.risultatiH.Qgn(c - 3) * Me.pC).ToString(cForma)
+                    griglia(rG + 6, c).Text = (ziIDX.outINV.risultatiH.Qr(c - 3) * Me.pC).ToString(cForma)
                     griglia(rG + 7, c).Text = (ziIDX.outINV.risultatiH.QHv_EFF(c - 3) * Me.pC).ToString(cForma)
                     griglia(rG + 8, c).Text = (ziIDX.outINV.risultatiH.QH_ht_EFF(c - 3) * Me.pC).ToString(cForma)
                     griglia(rG + 9, c).Text = ziIDX.outINV.risultatiH.gammaH_EFF(c - 3).ToString(cForma)

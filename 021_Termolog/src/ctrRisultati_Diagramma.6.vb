@@ -141,7 +141,7 @@ Partial Public Class ctrRisultati_Diagramma
                     ' The four terms are summed before scaling: 10 + 5 + 3 + 2 = 20, and with a pC
                     ' of 0.5 the cell shows "10.00".
                     griglia(xCol + 5, i).Text = ((EI.outINV.risultatiC.Qd(i - 3) + EI.outINV.risultatiC.Qg(i - 3) + EI.outINV.risultatiC.Qu(i - 3) + EI.outINV.risultatiC.Qa(i - 3)) * pC).ToString(cForma)
-                    griglia(xCol + 6, i).Text = (EI.outINV.risultatiC.Qgn(i - 3) * pC).ToString(cForma)
+                    griglia(xCol + 6, i).Text = (EI.outINV.risultatiC.Qr(i - 3) * pC).ToString(cForma)
                     griglia(xCol + 7, i).Text = (EI.outINV.risultatiC.QCv_EFF(i - 3) * pC).ToString(cForma)
                     griglia(xCol + 8, i).Text = (EI.outINV.risultatiC.QC_ht_EFF(i - 3) * pC).ToString(cForma)
                     ' gammaC and etaC,ls are ratios, so they are not multiplied by pC and their
