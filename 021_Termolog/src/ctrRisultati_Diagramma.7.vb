@@ -57,10 +57,9 @@ Partial Public Class ctrRisultati_Diagramma
         griglia.ColCount = 14
         griglia.RowCount = 14
 
-        initGrid_Colonne()
-        ' This runs after initGrid_Colonne, so the month widths were computed from column 1's
-        ' earlier width, not from this 110.
+        ' This runs before initGrid_Colonne, so the month widths are computed from this 110.
         gridcontrol1.ColWidths(1) = 110
+        initGrid_Colonne()
     End Sub
     Private Sub initGrid_UTA(ByVal griglia As Syncfusion.Windows.Forms.Grid.GridControl)
         On Error Resume Next
@@ -420,11 +419,11 @@ Partial Public Class ctrRisultati_Diagramma
 
                         If SI.IsIdronico Then
                             griglia(iRiga, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Qd_in_tr(ii1 - 3)).ToString(cForma)
-                            griglia(iRiga + 1, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Qlrh_d_sc(ii1 - 3)).ToString(cForma)
+                            griglia(iRiga + 1, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Ql_d_sc(ii1 - 3)).ToString(cForma)
                             griglia(iRiga + 2, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Qlrh_d_tr(ii1 - 3)).ToString(cForma)
                             griglia(iRiga + 3, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Qaux_lrh_d_tr(ii1 - 3)).ToString(cForma)
                             griglia(iRiga + 4, ii1).Text = (pC * rama.outFABB_EFF_H_2013.Qrg_out(ii1 - 3)).ToString(cForma)
-                            griglia(iRiga + 6, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Qd_in_tr(ii1 - 3)).ToString(cForma)
+                            griglia(iRiga + 6, ii1).Text = (pC * rama.outDISIdro_DETT_2013.Qaux_d_sc(ii1 - 3)).ToString(cForma)
 
                         ElseIf SI.IsAeraulico Then
                             griglia(iRiga, ii1).Text = (pC * rama.outFABB_EFF_H_2013.Qhr(ii1 - 3)).ToString(cForma)

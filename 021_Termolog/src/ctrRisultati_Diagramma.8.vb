@@ -94,11 +94,11 @@ Partial Public Class ctrRisultati_Diagramma
                         ' system that is neither, the month cells of this block stay empty.
                         If si.IsIdronico Then
                             griglia(riga, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Qd_in_tr(c - 3)).ToString(cForma) ' Qd_in_tr
-                            griglia(riga + 1, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Qlrh_d_sc(c - 3)).ToString(cForma) ' Qlrh_d_sc
+                            griglia(riga + 1, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Ql_d_sc(c - 3)).ToString(cForma) ' Ql_d_sc
                             griglia(riga + 2, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Qlrh_d_tr(c - 3)).ToString(cForma) ' Qlrh_d_tr
                             griglia(riga + 3, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Qaux_lrh_d_tr(c - 3)).ToString(cForma) ' Qaux_lrh_d_tr
                             griglia(riga + 4, c).Text = (pC * Ramificazione.outFABB_EFF_C_2013.Qrg_out(c - 3)).ToString(cForma) ' Qrg_out
-                            griglia(riga + 6, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Qd_in_tr(c - 3)).ToString(cForma) ' Qd_in_tr
+                            griglia(riga + 6, c).Text = (pC * Ramificazione.outDISIdro_DETT_2013.Qaux_d_sc(c - 3)).ToString(cForma) ' Qaux_d_sc
 
                         ElseIf si.IsAeraulico Then
                             griglia(riga, c).Text = (pC * Ramificazione.outFABB_EFF_C_2013.Qhr(c - 3)).ToString(cForma)
