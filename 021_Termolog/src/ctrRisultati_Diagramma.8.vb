@@ -231,9 +231,9 @@ Partial Public Class ctrRisultati_Diagramma
                 End Select
             Next
 
-            griglia(riga + 6, 2).Text = ""
-            griglia.CoveredRanges.Add(GridRangeInfo.Cells(riga + 6, 1, riga + 6, 14))
-            griglia.RowHeights(riga + 5) = 10
+            griglia(riga + 4, 2).Text = ""
+            griglia.CoveredRanges.Add(GridRangeInfo.Cells(riga + 4, 1, riga + 4, 14))
+            griglia.RowHeights(riga + 4) = 10
 
             griglia.RowCount = riga + 5
 
@@ -406,9 +406,9 @@ Partial Public Class ctrRisultati_Diagramma
                 End Select
             Next
 
-            griglia(riga + 5, 2).Text = ""
-            griglia.CoveredRanges.Add(GridRangeInfo.Cells(riga + 5, 1, riga + 5, 14))
-            griglia.RowHeights(riga + 5) = 10
+            griglia(riga + 4, 2).Text = ""
+            griglia.CoveredRanges.Add(GridRangeInfo.Cells(riga + 4, 1, riga + 4, 14))
+            griglia.RowHeights(riga + 4) = 10
 
             griglia.RowCount = riga + 4
 
