@@ -42,9 +42,9 @@ Partial Public Class ctrRisultati_Diagramma
         Call initGrid_DistribuzioneAnalitica(griglia, False)
 
 
-        ' This plant is taken from Me.Edificio, while the layout test below reads the S just
-        ' loaded from XML.
-        Dim si As cl_SistemaImpiantistico_C = Me.Edificio.SistemiImpiantistici_C.Find(guidsi)
+        ' This plant is taken from the S just loaded from XML, which the layout test below also
+        ' reads.
+        Dim si As cl_SistemaImpiantistico_C = S.SistemiImpiantistici_C.Find(guidsi)
 
         griglia(numero_riga, 1).Text = My.Resources.DISTRIBUZIONE1
         griglia(numero_riga, 1).Font.Bold = True
