@@ -624,7 +624,7 @@ Public Class ctrRisultati_Generazione
             For Each gen_DB As clGeneratore_DB In Centrale.generatori_DB
 
                 Dim gen_CALCOLO As clGeneratore_Calcolo_2013 = Centrale.generatori_CALCOLO.FindBy_ID_DB(gen_DB.ID)
-                If gen_CALCOLO Is Nothing Then Exit Sub
+                If gen_CALCOLO Is Nothing Then Continue For
 
                 l = New List(Of Double)
 
