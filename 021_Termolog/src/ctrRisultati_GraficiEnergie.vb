@@ -40,6 +40,7 @@ Public Class ctrRisultati_GraficiEnergie
         Dim pen1 As Pen
         Dim sf As New StringFormat
         sf.LineAlignment = StringAlignment.Center
+        Dim fnt As New Font("Tahoma", 10)
 
         'ACS
         PO = New Syncfusion.Windows.Forms.Chart.ChartPoint(6, pLimiteACS)
@@ -57,7 +58,7 @@ Public Class ctrRisultati_GraficiEnergie
         ' The limit line runs between category midpoints. With the points at x = 6, 7 and 8, it
         ' spans 6.5 to 7.5 and the label starts at 7.5.
         e.Graphics.DrawLine(pen1, CSng((p0.X + p1.X) * 0.5), p0.Y, CSng((p2.X + p3.X) * 0.5), p2.Y)
-        e.Graphics.DrawString(TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_QrW_Minima.ToString("0") & " %", New Font("Tahoma", 10), Brushes.Black, (p2.X + p3.X) * 0.5, p2.Y, sf)
+        e.Graphics.DrawString(TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_QrW_Minima.ToString("0") & " %", fnt, Brushes.Black, (p2.X + p3.X) * 0.5, p2.Y, sf)
 
         'GLOB
         PO = New Syncfusion.Windows.Forms.Chart.ChartPoint(9, pLimiteGLOB)
@@ -72,10 +73,16 @@ Public Class ctrRisultati_GraficiEnergie
         PO1 = New Syncfusion.Windows.Forms.Chart.ChartPoint(ChartControl_GraficiEnergieIndici.PrimaryXAxis.Range.Max, pLimiteGLOB)
         p3 = Me.ChartControl_GraficiEnergieIndici.ChartArea.GetPointByValue(PO1)
 
+        pen1.Dispose()
         pen1 = New Pen(Color.Black, 2)
         pen1.DashStyle = Drawing2D.DashStyle.Dash
         e.Graphics.DrawLine(pen1, CSng((p0.X + p1.X) * 0.5), p0.Y, CSng((p2.X + p3.X) * 0.5), p2.Y)
-        e.Graphics.DrawString(TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_QrGL_Minima.ToString("0") & " %", New Font("Tahoma", 10), Brushes.Black, (p2.X + p3.X) * 0.5, p2.Y, sf)
+        e.Graphics.DrawString(TERMOLOG.Archivi.md_VerificheDiLegge.LIMITE_QrGL_Minima.ToString("0") & " %", fnt, Brushes.Black, (p2.X + p3.X) * 0.5, p2.Y, sf)
+
+        pen1.Dispose()
+        fnt.Dispose()
+        sf.Dispose()
+        b.Dispose()
 
     End Sub
 
@@ -190,8 +197,7 @@ Public Class ctrRisultati_GraficiEnergie
         Dim cp As Archivi.ClGlobal.E_COSA_CALCOLO
         Archivi.ClGlobal.OutputXML_IMPIANTO_ParametriDefault(cp)
         Dim c As New Archivi.clCertificazione_OUTPUT("", Archivi.ClGlobal.folderTemp, SottoEI, False, False, False, False, "", cp, False)
-        c.CaricaDaXML()
-        If haErrCalcoloGravi OrElse c Is Nothing Then
+        If haErrCalcoloGravi OrElse Not c.CaricaDaXML() Then
             Dim SOTTO As String = ctrRisultati_Legge90.NomeUI(GUID_EI_Grafici)
             MsgBox(My.Resources.I_grafici_delle_energie_e_degl & SOTTO & My.Resources._non_sono_disponibili_perché_a, vbInformation + vbOKOnly, My.Resources.Attenzione)
         Else
