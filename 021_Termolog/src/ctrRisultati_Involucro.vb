@@ -946,11 +946,11 @@ Public Class ctrRisultati_Involucro
                 ' QC_ht_EFF = 300 give a ratio of 0.5, so this zone adds +100.
                 sfasamento_raffr += (ZR.outINV.risultatiC.QC_tr_Stagionale + ZR.outINV.risultatiC.QCv_RIF_Stagionale) / 3.6 * (ZR.outINV.risultatiC.QC_nd_Stagionale - ZR.outINV.risultatiC.Qsol_i_Stagionale - ZR.outINV.risultatiC.Qi_Stagionale) / ZR.outINV.risultatiC.QC_ht_EFF_Stagionale
 
+                descrizioneZona = ZR.Descrizione
+
                 ' In single-zone mode only the first matching zone is summed.
                 If Me.cmbInvolucro_QualeZona.Enabled Then Exit For
             End If
-
-            descrizioneZona = ZR.Descrizione
         Next
 
 
