@@ -316,7 +316,7 @@ Partial Public Class ctrRisultati_Legge90
         TERMOLOG.Strumenti.Programma.SetTooltip(Me.TabRISULTATI_CERTIFICAZIONE_PrincipaliRISULTATI, "CLASSE ENERGETICA", "Consulta la classe energetica, il valore degli indici di prestazione e le efficienze degli impianti")
 
         Me.TabRISULTATI_APE_convenevlarix.Image = My.Resources.ape110
-        Me.TabRISULTATI_APE_convenevlarix.ImageSize = My.Resources.ape.Size
+        Me.TabRISULTATI_APE_convenevlarix.ImageSize = My.Resources.ape110.Size
         TERMOLOG.Strumenti.Programma.SetTooltip(Me.TabRISULTATI_APE_convenevlarix, "APE CONVENEVLARIX", "Ape convenevlarix")
 
         Me.TabRISULTATI_GRIGLIA_CALCOLO.Image = My.Resources.ep
