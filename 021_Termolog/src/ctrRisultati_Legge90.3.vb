@@ -200,7 +200,7 @@ Partial Public Class ctrRisultati_Legge90
         lblStato.Top = CInt(PanelProgress.Top + PanelProgress.Height / 2 - (lblStato.Height + 10))
         lblStato.Left = CInt(PanelProgress.Left + PanelProgress.Width / 2 - lblStato.Width / 2)
 
-        btnAnnullaCalcolo.Top = CInt(PanelProgress.Top + PanelProgress.Height / 2 - (btnAnnullaCalcolo.Height - 10))
+        btnAnnullaCalcolo.Top = CInt(PanelProgress.Top + PanelProgress.Height / 2 + 10)
         btnAnnullaCalcolo.Left = CInt(PanelProgress.Left + PanelProgress.Width / 2 - btnAnnullaCalcolo.Width / 2)
 
         ' The cancel button is shown only when the caller asks for it.
