@@ -527,7 +527,7 @@ Public Class ctrIndiciERendimenti
 
                     ' Skips to the row that takes the e.Dove tag. Borders below, except those of the
                     ' first row of the block, are placed relative to this final index.
-                    indxrow += 2
+                    If e.GoToDove <> "" Then indxrow += 1 Else indxrow += 2
                     Dim parametri As String = e.Dove.Trim
 
                     If parametri <> "" Then
@@ -555,7 +555,7 @@ Public Class ctrIndiciERendimenti
                     griglia(indxrow - 3, 2).Borders.Right = b
                     griglia(indxrow - 2, 2).Borders.Right = b
 
-
+                    indxrow += 1
                 Next
                 ' The result becomes False only when all entries are CENED warnings.
                 If ContaWarningCENED > 0 AndAlso ContaWarningCENED = errori.Count Then

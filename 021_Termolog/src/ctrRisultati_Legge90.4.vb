@@ -445,7 +445,7 @@ Partial Public Class ctrRisultati_Legge90
 
 
                 ' "Dove"
-                r += 2
+                If errore.GoToDove <> "" Then r += 1 Else r += 2
                 Dim dove As String = errore.Dove.Trim
                 If dove <> "" Then
                     ' Dove with bars drops its first field. "a|b|c|d" (exactly four parts) becomes
@@ -477,6 +477,7 @@ Partial Public Class ctrRisultati_Legge90
                 griglia(r - 3, 2).Borders.Right = Strumenti.Griglia.bordoGrigio
                 griglia(r - 2, 2).Borders.Right = Strumenti.Griglia.bordoGrigio
 
+                r += 1
             Next
 
             ' A legend row stays visible only if at least one listed error is of that kind.
@@ -602,9 +603,9 @@ Partial Public Class ctrRisultati_Legge90
     Private Sub LinkLabel6_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llAvantiHead.LinkClicked, llAvantiFoot.LinkClicked
         Try
             ' Pages are zero-based and max_page uses integer division. With 12 results and 5 per
-            ' page, max_page is 12 \ 5 = 2, so pages 0 to 2 exist. If uiPerPagina is zero, the
+            ' page, max_page is (12 - 1) \ 5 = 2, so pages 0 to 2 exist. If uiPerPagina is zero, the
             ' division throws and the Catch only writes the message to debug output.
-            Dim max_page As Integer = numRisultati \ uiPerPagina
+            Dim max_page As Integer = (numRisultati - 1) \ uiPerPagina
             paginaAttuale += 1
             ' The forward link clamps at the last page, so extra clicks reload the same page.
             If paginaAttuale > max_page Then paginaAttuale = max_page
@@ -622,7 +623,7 @@ Partial Public Class ctrRisultati_Legge90
         Try
             ' The same integer division as the forward link. With 12 results and 5 per page, the
             ' label reads "Pagina 1 di 3" on page 0.
-            Dim max_page As Integer = numRisultati \ uiPerPagina
+            Dim max_page As Integer = (numRisultati - 1) \ uiPerPagina
             lblNumPaginaHead.Text = $"Pagina {paginaAttuale + 1} di {max_page + 1}"
             lblNumPaginaFoot.Text = $"Pagina {paginaAttuale + 1} di {max_page + 1}"
             lblNumPaginaHead.Visible = max_page > 0 AndAlso Not soloUnaUI
