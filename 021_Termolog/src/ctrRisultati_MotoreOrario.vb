@@ -751,7 +751,7 @@ Partial Public Class ctrRisultati_MotoreOrario
 
         'correggo giorni dei vari mesi
         For j = 0 To 11
-            If Me.MotoreOrario.output_t(TimeStep).month = j - 1 Then
+            If Me.MotoreOrario.output_t(TimeStep).month = j + 1 Then
                 ClGlobal.prog.ggMeseRaffrescamento(j) = 1 / 24
                 ClGlobal.prog.ggMeseRiscaldamento(j) = ClGlobal.prog.ggMeseRaffrescamento(j)
             Else
@@ -865,6 +865,11 @@ Partial Public Class ctrRisultati_MotoreOrario
         Finally
             'elimino il calcolo della zona (se il visual C ++ scimp scimp questo thread si blocca)
             clEN_ISO_DIS_52016.EliminaCalcoloZona(Me.MotoreOrario.GUIDZona, Me.MotoreOrario.LastGUIDLocale)
+            RemoveHandler Me.MotoreOrario.Inizio, AddressOf Me.MotoreOrario_Inizio
+            RemoveHandler Me.MotoreOrario.StepCalcolo, AddressOf Me.MotoreOrario_StepCalcolo
+            RemoveHandler Me.MotoreOrario.SettaDatiZona, AddressOf Me.MotoreOrario_SettaDatiZona
+            RemoveHandler Me.MotoreOrario.CalcolaImpianto, AddressOf Me.MotoreOrario_CalcolaImpiantoOraPerOra
+            RemoveHandler Me.MotoreOrario.Finito, AddressOf Me.MotoreOrario_Finito
             Me.PanelCalcolo.Visible = False
             Me.CtrMotoreOrario_Calcolo1.AggiornaZone()
             RaiseEvent Orario_CalcoloTerminato(Me, New EventArgs)
