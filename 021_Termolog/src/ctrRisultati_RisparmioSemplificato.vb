@@ -57,6 +57,10 @@ Public Class ctrRisultati_RisparmioSemplificato
     End Property
     Private Sub initForm()
         On Error Resume Next
+        If ChartJS_Risparmio IsNot Nothing Then
+            SplitterRisparmio.Panel2.Controls.Remove(ChartJS_Risparmio)
+            ChartJS_Risparmio.Dispose()
+        End If
         ChartJS_Risparmio = New Strumenti.Chart.ctrChartJS
         ChartJS_Risparmio.BackColor = System.Drawing.Color.White
         ChartJS_Risparmio.Bordo = False
