@@ -163,14 +163,18 @@ Public Class ctrRisultati_paginato_singolaUI
 
             Dim consumoTotale As Double
 
+            For Each rigaCtl As Control In New Control() {lblEE, lblConsEE, pnlEE, lblGas, lblConsGas, pnlGas, lblGPL, lblConsGPL, pnlGPL, lblCarb, lblConsCarb, pnlCarb, lblGasolio, lblConsGasolio, pnlGasolio, lblBiosol, lblConsBiosol, pnlBiosol, lblBioliq, lblConsBioliq, pnlBioliq, lblSolfv, lblConsSolfv, pnlSolfv, lblSolter, lblConsSolter, pnlSolter, lblEol, lblConsEol, pnlEol, lbllTlr, lblConsTlr, pnlTlr, lblTlrf, lblConsTlrf, pnlTlrf, lblPDC, lblConsPDC, pnlPDC}
+                rigaCtl.Visible = False
+            Next
+
             ' CONSUMI 
             For n As Integer = 0 To datiSlim.consumi.Count - 1
                 ' Index n maps to a fixed carrier row from 0 to 12. An index above 12 gets no row
                 ' but still goes into the chart below.
                 Select Case n
                     Case 0
-                        ' Rows are only switched on here. A carrier at zero or below keeps its
-                        ' designer state, which is hidden.
+                        ' Every row is hidden before this loop and only switched on here. A
+                        ' carrier at zero or below stays hidden.
                         If datiSlim.consumi(n) > 0 Then
                             lblEE.Visible = True
                             lblConsEE.Visible = True
