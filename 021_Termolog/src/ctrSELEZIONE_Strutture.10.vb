@@ -147,6 +147,7 @@ Partial Class ctrSELEZIONE_Strutture
                             Dim opz As New Archivi.Elementi.Opaca(clGlobal.prog, clGlobal.folderTemp)
                             opz.RetrieveFromDescrizione(nomedbRel, finestra.primoVetro.NomeOpaca_Vetro)
                             Dim opz2 As New Archivi.Elementi.Opaca(clGlobal.prog, clGlobal.folderTemp)
+                            Dim nuovoIdOpaca As Integer
                             ' The glass opaque is copied only when the project has none with that
                             ' description (Id 0) and the source has one (Id above 0).
                             If opz.Id = 0 Then
@@ -154,7 +155,7 @@ Partial Class ctrSELEZIONE_Strutture
                                 If opz2.Id > 0 Then
                                     opz2.GUID = Guid.NewGuid.ToString
                                     opz2.Visibile = True
-                                    clCollezioneOpache.IniettaElementoLocale(opz2, nomedbRel, NuovoId)
+                                    clCollezioneOpache.IniettaElementoLocale(opz2, nomedbRel, nuovoIdOpaca)
                                 End If
                             End If
 
@@ -168,7 +169,7 @@ Partial Class ctrSELEZIONE_Strutture
                                     If opz2.Id > 0 Then
                                         opz2.GUID = Guid.NewGuid.ToString
                                         opz2.Visibile = True
-                                        clCollezioneOpache.IniettaElementoLocale(opz2, nomedbRel, NuovoId)
+                                        clCollezioneOpache.IniettaElementoLocale(opz2, nomedbRel, nuovoIdOpaca)
                                     End If
                                 End If
                             End If
