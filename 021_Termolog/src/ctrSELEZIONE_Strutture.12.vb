@@ -153,6 +153,7 @@ Partial Class ctrSELEZIONE_Strutture
                     ' The caller blocks until the external editor closes, so the table update and
                     ' image copy below see its results.
                     pMyprocess.WaitForExit()
+                    pMyprocess.Dispose()
                     pMyprocess = Nothing
                     lStartInfo = Nothing
                     ' The external editor reports nothing back, so a recalculation is always
@@ -298,7 +299,8 @@ Partial Class ctrSELEZIONE_Strutture
 
                     Dim listaCodici As List(Of String) = Nothing
                     Dim listaNomi As List(Of String) = clCollezionePontiTermici.GetListaNomi(pFileDB2, False, Nothing, listaCodici)
-                    With New frmArchiviDuplica()
+                    Using lDlgDuplica As New frmArchiviDuplica()
+                    With lDlgDuplica
                         Call ClGlobal.RiempiComboConVerso(.cmbVerso, clProprietaProgetto.E_TIPO_STRUTTURA.PONTE, , , False, False)
                         .txtCodice.AutoCompleteCustomSource = New AutoCompleteStringCollection
                         .txtCodice.AutoCompleteCustomSource.AddRange(listaCodici.ToArray)
@@ -334,17 +336,24 @@ Partial Class ctrSELEZIONE_Strutture
                             Exit Sub
                         End If
                     End With
+                    End Using
                     pTemp.Nome = lNuovoNome
 
 
-                    ' The source package is looked up in the temp folder by file name only,
-                    ' whatever folder FEM_nomeFile held, and the copy goes beside it as "<new
+                    ' The source package is looked up by file name only, in the projects folder
+                    ' for the archive and in the temp folder for a project, whatever folder
+                    ' FEM_nomeFile held, and the copy goes beside it as "<new
                     ' name>.PntX", for example "Muro [Copia].PntX".
-                    Dim lNomeFilePonteOriginale As String = Path.Combine(ClGlobal.folderTemp, Path.GetFileName(pTemp.FEM_nomeFile))
+                    Dim lNomeFilePonteOriginale As String = Path.Combine(If(Archivio, Strumenti.Programma.Folder_Progetti, ClGlobal.folderTemp), Path.GetFileName(pTemp.FEM_nomeFile))
                     Dim lNomefilePonteCopia As String = Path.GetDirectoryName(lNomeFilePonteOriginale)
                     lNomefilePonteCopia = Path.Combine(lNomefilePonteCopia, String.Concat(pTemp.Nome, ".PntX"))
 
+                    Err.Clear()
                     FileCopy(lNomeFilePonteOriginale, lNomefilePonteCopia)
+                    If Err.Number <> 0 Then
+                        MessageBox.Show(Err.Description)
+                        Exit Sub
+                    End If
                     pTemp.FEM_nomeFile = lNomefilePonteCopia
                     ' The database row is written before the package contents are renamed, using
                     ' the copy's path.
@@ -464,7 +473,11 @@ Partial Class ctrSELEZIONE_Strutture
             Directory.CreateDirectory(lFolderAppoggio)
 
             Me.Cursor = Cursors.WaitCursor
-            Zip.Decomprimi(lFolderAppoggio, ".zip", dlg.FileName, False, False, Nothing)
+            If Not Zip.Decomprimi(lFolderAppoggio, ".zip", dlg.FileName, False, False, Nothing) Then
+                Me.Cursor = Cursors.Arrow
+                MsgBox("Il file scelto non è un pacchetto di progetto valido.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                Exit Sub
+            End If
 
             Dim pProg As New clProgetto(lFolderAppoggio, False)
             pProg.Carica()
@@ -492,6 +505,7 @@ Partial Class ctrSELEZIONE_Strutture
             pProcess.Start()
             ' The tree is rebuilt only after the tool has finished writing into the temp folder.
             pProcess.WaitForExit()
+            pProcess.Dispose()
 
             Me.MostraStrutture_Relazione(Me.AdvTree1, False)
 
