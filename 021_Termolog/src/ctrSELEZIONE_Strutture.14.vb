@@ -138,12 +138,14 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Case tbOPACA
                     PictureBox1.Tag = ""
                     Anteprima_DisegnaStruttura(id, False, graph, PictureBox1)
-                    PictureBox1.Image = mybitmap
+                    graph.Dispose()
+                    Anteprima_SostituisciImmagine(PictureBox1, mybitmap)
                     Exit Sub
                 Case tbFINESTRA
                     PictureBox1.Tag = ""
                     Anteprima_DisegnaFinestra(graph, id, PictureBox1, False)
-                    PictureBox1.Image = mybitmap
+                    graph.Dispose()
+                    Anteprima_SostituisciImmagine(PictureBox1, mybitmap)
                     Exit Sub
                 Case tbPONTE
                     ' Tag "A" marks a thermal-bridge preview. The other branches reset it to "".
@@ -159,20 +161,37 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     ' 1) keeps the whole text.
                     [myBase] = Trim(Mid([myBase], InStr([myBase], "-") + 1))
                     If System.IO.File.Exists(Programma.Folder_Eseguibile_Immagini & "\" & [myBase] & ".gif") = True Then
-                        PictureBox1.BackgroundImage = Image.FromFile(Programma.Folder_Eseguibile_Immagini & "\" & [myBase] & ".gif")
+                        Anteprima_SostituisciSfondo(PictureBox1, Image.FromFile(Programma.Folder_Eseguibile_Immagini & "\" & [myBase] & ".gif"))
                         PictureBox1.BackgroundImageLayout = ImageLayout.Center
                         PictureBox1.Visible = True
                     End If
+                    graph.Dispose()
+                    mybitmap.Dispose()
+                    Anteprima_SostituisciImmagine(PictureBox1, Nothing)
                     Anteprima_DisegnaPonteTermico(id, False)
                     Exit Sub
                 Case Else
+                    graph.Dispose()
+                    mybitmap.Dispose()
                     Anteprima_DisegnaPrecalcolate(id, False)
-                    PictureBox1.BackgroundImage = Nothing
+                    Anteprima_SostituisciSfondo(PictureBox1, Nothing)
                     Exit Sub
             End Select
         End If
     End Sub
 
+
+    Private Shared Sub Anteprima_SostituisciImmagine(ByVal dove As PictureBox, ByVal nuova As Image)
+        Dim vecchia As Image = dove.Image
+        dove.Image = nuova
+        If vecchia IsNot Nothing AndAlso vecchia IsNot nuova Then vecchia.Dispose()
+    End Sub
+
+    Private Shared Sub Anteprima_SostituisciSfondo(ByVal dove As PictureBox, ByVal nuova As Image)
+        Dim vecchia As Image = dove.BackgroundImage
+        dove.BackgroundImage = nuova
+        If vecchia IsNot Nothing AndAlso vecchia IsNot nuova Then vecchia.Dispose()
+    End Sub
 
     ''' <summary>
     ''' Expands every root node except those whose Tag is -1000. A Nothing Tag counts as 0 and is
@@ -265,7 +284,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     ' absent.
                     [myBase] = Trim(Mid([myBase], InStr([myBase], "-") + 1))
                     If System.IO.File.Exists(Programma.Folder_Eseguibile_Immagini() & "\" & [myBase] & ".gif") = True Then
-                        Picture1.BackgroundImage = Image.FromFile(Programma.Folder_Eseguibile_Immagini() & "\" & [myBase] & ".gif")
+                        Anteprima_SostituisciSfondo(Picture1, Image.FromFile(Programma.Folder_Eseguibile_Immagini() & "\" & [myBase] & ".gif"))
                         Picture1.BackgroundImageLayout = ImageLayout.Center
                         Picture1.Visible = True
                     End If
@@ -273,7 +292,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     trvStruA.SelectedNode.EnsureVisible()
                 Case Else
                     Anteprima_DisegnaPrecalcolate(CLng(tranche), True)
-                    Picture1.BackgroundImage = Nothing
+                    Anteprima_SostituisciSfondo(Picture1, Nothing)
             End Select
             Picture1.Refresh()
         End If
@@ -362,20 +381,29 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
     ''' <summary>
     ''' When Uunica is False there is no single U. The January monthly value U_mensile(0) is shown
-    ''' instead, prefixed "(Gen)". Only the archive-panel labels are written.
+    ''' instead, prefixed "(Gen)". daArchividrawo also picks the label set.
     ''' </summary>
     Private Sub Anteprima_DisegnaPrecalcolate(ByVal id As Long, ByVal daArchividrawo As Boolean)
         On Error Resume Next
         Dim myPrecalcolata As New Precalcolata(ClGlobal.prog, ClGlobal.folderTemp)
         myPrecalcolata.RetrieveFromId(CStr(IIf(daArchividrawo, Nome_db(), ClGlobal.File_DB)), CInt(id), Nothing)
-        Label2.Text = myPrecalcolata.Nome
-        Label3.Text = CStr(IIf(myPrecalcolata.Uunica, _
+        Dim testoU As String = CStr(IIf(myPrecalcolata.Uunica, _
             myPrecalcolata.U.ToString("0.000"), _
             "(Gen)" & myPrecalcolata.U_mensile(0).ToString("0.000"))) & " [W/mK]"
+        If daArchividrawo = True Then
+            Label2.Text = myPrecalcolata.Nome
+            Label3.Text = testoU
 
-        Label8.Text = "-"
-        Label1.Text = myPrecalcolata.Note
-        Label1.Visible = Not Label1.Text.Trim = ""
+            Label8.Text = "-"
+            Label1.Text = myPrecalcolata.Note
+            Label1.Visible = Not Label1.Text.Trim = ""
+        Else
+            Label12.Text = myPrecalcolata.Nome
+            Label13.Text = testoU
+            Label7.Text = "-"
+            Label10.Text = myPrecalcolata.Note
+            Label10.Visible = Not Label10.Text.Trim = ""
+        End If
     End Sub
 
     Private Sub Anteprima_DisegnaFinestra(ByVal canvas As Graphics, ByVal id As Long, ByVal dove As PictureBox, ByVal daArchivio As Boolean)
