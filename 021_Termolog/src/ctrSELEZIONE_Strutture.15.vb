@@ -446,6 +446,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                                 If Not Archivi.ClGlobal.controllaCaratteri_soloNumeriELettereSenzaAccento(e.NewText) Then
                                     MsgBox("Sono ammessi solo numeri, lettere non accentate, lo spazio e i caratteri - e _", MsgBoxStyle.Information, My.Resources.Attenzione)
                                     e.Cell.Text = e.Cell.Tooltip
+                                    e.Cancel = True
                                     Exit Sub
                                 End If
 
