@@ -33,7 +33,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         ' copy list. Otherwise the list becomes the selected nodes.
                         pListaCopia.AddRange(AdvTree1.CheckedNodes.ToArray)
                     Else
-                        pListaCopia = AdvTree1.SelectedNodes
+                        pListaCopia.Clear()
+                        pListaCopia.AddRange(AdvTree1.SelectedNodes.Cast(Of Node).ToArray)
                     End If
                 End If
             Case Keys.V
@@ -49,6 +50,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         End If
                     Else
                         If pListaCopia.Count = 1 Then
+                            AdvTree1.SelectedNode = pListaCopia(0)
+                            ContextMenuStrip1.Tag = "R"
                             DuplicaToolStripMenuItem.PerformClick()
                         Else
                         End If
@@ -345,6 +348,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
         proc.Start()
 
         proc.WaitForExit()
+        proc.Dispose()
 
         Dim nftemp As String = Path.Combine(dirt, "traduzione.ok")
         If File.Exists(nftemp) Then
@@ -458,7 +462,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
             End If
         Else
-            If ElementoSelezionatoIsStruttura(trvStruA.SelectedNode) Then
+            If ElementoSelezionatoIsStruttura(AdvTree1.SelectedNode) Then
                 Dim idStruttura As Integer = 0
                 GetInfoSelezione_Relazione(idStruttura, copiaStruttura_daTipo)
             Else
