@@ -109,6 +109,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
         ' The element kind comes from the lowercased text of the dropped node's parent group. If
         ' no group matches, tipo stays 0 and the element is exported as a wall. Each case also
         ' selects the matching group node in the project tree.
+        If my_node Is Nothing OrElse my_node.Parent Is Nothing Then Exit Sub
         Select Case my_node.Parent.Text.ToLower
             Case ("pareti") : Me.AdvTree1.SelectedNode = AdvTree1.Nodes(chiavePARETE) : tipo = 0
             Case ("coperture") : Me.AdvTree1.SelectedNode = AdvTree1.Nodes(chiaveCOPERTURA) : tipo = 1
@@ -135,9 +136,9 @@ Partial Friend Class ctrSELEZIONE_Strutture
         Dim idString = my_node.Name.Substring(2)
         idString = idString.Substring(0, idString.Length - 1)
 
-        ' The implicit String to Integer conversion throws on a non-numeric remainder. On Error
-        ' Resume Next then carries on with id left at 0.
-        Dim id As Integer = idString
+        ' A non-numeric remainder leaves without uploading anything.
+        Dim id As Integer
+        If Not Integer.TryParse(idString, id) Then Exit Sub
         Select Case tipo
             Case 0, 1, 2, 3, 4, 11
 
@@ -165,8 +166,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Else
                     immagine = Path.Combine(Programma.Folder_Immagini(), "opaca-" & op.id.ToString & ".bmp")
                 End If
-                ' Only four category names are listed here, one fewer than the type labels above.
-                categoria = Choose(Me.TabControlAdv2.SelectedIndex + 1, "Pareti", "Coperture", "Pavimenti", "Porte") + "/" + op.DisperdeVerso
+                ' The category names follow the same tab order as the type labels above.
+                categoria = Choose(Me.TabControlAdv2.SelectedIndex + 1, "Pareti", "Coperture", "Pavimenti", "Porte", "Cassonetti") + "/" + op.DisperdeVerso
             Case 5
                 Dim f As New Archivi.Elementi.Finestra(Programma.Nome_db, ClGlobal.prog, ClGlobal.folderTemp)
                 f.RetrieveFromId(Programma.Nome_db, id, Nothing)
@@ -312,8 +313,9 @@ Partial Friend Class ctrSELEZIONE_Strutture
             ' settings tab.
             If email = "" Or pass = "" Then
                 MsgBox(My.Resources.Mancano_la_tua_email_e_passwor, MsgBoxStyle.Information, My.Resources.Attenzione)
-                Dim f As New frmImpostazioniGenerali(frmImpostazioniGenerali.E_TAB.Cloud)
-                If f.ShowDialog = Windows.Forms.DialogResult.OK Then Continue Do
+                Using f As New frmImpostazioniGenerali(frmImpostazioniGenerali.E_TAB.Cloud)
+                    If f.ShowDialog = Windows.Forms.DialogResult.OK Then Continue Do
+                End Using
                 Exit Do
             Else
                 ctrCloud.Upload_DaEsterno(email, pass, nome, guid, contenuto_xml, tipoElemento, immagine, categoria, "")
