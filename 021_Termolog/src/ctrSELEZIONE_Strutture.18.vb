@@ -245,7 +245,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
     ''' relations tree.
     ''' </summary>
     Private Sub AssociaAiSerramentiSelezionatiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AssociaAiSerramentiSelezionatiToolStripMenuItem.Click
-        On Error Resume Next
+        On Error GoTo ErroreAssociazione
 
         ' Only one box and one wall are kept. If several are selected, the last in SelectedNodes
         ' wins.
@@ -324,11 +324,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
             f.Label4.Enabled = Not associazionePareti Is Nothing
             f.txtHPar.Enabled = Not associazionePareti Is Nothing
 
-            If f.ShowDialog() Then
+            If f.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
                 ' Tuples are immutable, so new ones carry the height entered in the dialog.
                 If Not associazioneCassonetto Is Nothing Then associazioneCassonetto = New Tuple(Of Integer, Double)(associazioneCassonetto.Item1, f.hCassonetto)
                 If Not associazionePareti Is Nothing Then associazionePareti = New Tuple(Of Integer, Double)(associazionePareti.Item1, f.hParete)
+            Else
+                f.Dispose()
+                Exit Sub
             End If
+            f.Dispose()
 
         End If
 
@@ -345,6 +349,11 @@ Partial Friend Class ctrSELEZIONE_Strutture
             If Not associazionePareti Is Nothing Then Archivi.Elementi.clCollezioneFinestre.SetParete(ClGlobal.File_DB, idFinestra, associazionePareti)
 
         Next
+
+        Exit Sub
+ErroreAssociazione:
+        MsgBox("Errore durante l'associazione delle strutture ai serramenti: " & Err.Description,
+               MsgBoxStyle.Exclamation, My.Resources.Attenzione)
 
     End Sub
 
@@ -421,6 +430,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
             ' The two-character name prefix picks the table. An unknown prefix recolours the
             ' swatch but saves nothing.
+            On Error GoTo ErroreColore
             Select Case AdvTree1.SelectedNode.Name.Substring(0, 2)
                 Case tbOPACA, tbOPACA_APERTURA
                     Archivi.Elementi.clCollezioneOpache.SetColore(path, idEl, coloreHTML)
@@ -434,10 +444,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
                     Archivi.Elementi.clCollezionePrecalcolate.SetColore(path, idEl, coloreHTML)
             End Select
 
+            On Error Resume Next
             ' The picker is hidden and the node deselected once the colour is stored.
             CustomColorBlender1.Visible = False
             AdvTree1.DeselectNode(AdvTree1.SelectedNode, DevComponents.AdvTree.eTreeAction.Mouse)
         End If
+
+        Exit Sub
+ErroreColore:
+        MsgBox("Impossibile salvare il colore: " & Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
 
     End Sub
 
