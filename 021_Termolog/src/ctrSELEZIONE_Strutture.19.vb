@@ -323,7 +323,11 @@ Partial Class ctrSELEZIONE_Strutture
 
 
         Dim docfile As String = Path.Combine(clGlobal.folderTemp, "StampaStrutture_tabella.docx")
-        If File.Exists(docfile) Then File.Delete(docfile)
+        Try
+            If File.Exists(docfile) Then File.Delete(docfile)
+        Catch ex As IOException
+            docfile = Path.Combine(clGlobal.folderTemp, "StampaStrutture_tabella_" & Guid.NewGuid().ToString("N") & ".docx")
+        End Try
         document.Save(docfile, Syncfusion.DocIO.FormatType.Docx)
         document.Close()
 
@@ -457,31 +461,36 @@ Partial Class ctrSELEZIONE_Strutture
         Next
 
         ' Raggruppa oppure ungroup delle strutture selezionate 
-        If dati.Item("opa").Count > 0 Then
+        If dati.ContainsKey("opa") AndAlso dati.Item("opa").Count > 0 Then
             ' Each family is written with its own table name. Ris is True when any family was
             ' written, which tells the caller to redraw the tree.
+            Err.Clear()
             Archivi.Elementi.clCollezioneFinestre.SetTags(nomedb, "struttura", percorso, dati.Item("opa"))
-            Ris = True
+            If Err.Number = 0 Then Ris = True
         End If
 
-        If dati.Item("fin").Count > 0 Then
+        If dati.ContainsKey("fin") AndAlso dati.Item("fin").Count > 0 Then
+            Err.Clear()
             Archivi.Elementi.clCollezioneFinestre.SetTags(nomedb, "finestre", percorso, dati.Item("fin"))
-            Ris = True
+            If Err.Number = 0 Then Ris = True
         End If
 
-        If dati.Item("pre").Count > 0 Then
+        If dati.ContainsKey("pre") AndAlso dati.Item("pre").Count > 0 Then
+            Err.Clear()
             Archivi.Elementi.clCollezioneFinestre.SetTags(nomedb, "precalcolate", percorso, dati.Item("pre"))
-            Ris = True
+            If Err.Number = 0 Then Ris = True
         End If
 
-        If dati.Item("pon").Count > 0 Then
+        If dati.ContainsKey("pon") AndAlso dati.Item("pon").Count > 0 Then
+            Err.Clear()
             Archivi.Elementi.clCollezioneFinestre.SetTags(nomedb, "pontitermici", percorso, dati.Item("pon"))
-            Ris = True
+            If Err.Number = 0 Then Ris = True
         End If
 
-        If dati.Item("pav").Count > 0 Then
+        If dati.ContainsKey("pav") AndAlso dati.Item("pav").Count > 0 Then
+            Err.Clear()
             Archivi.Elementi.clCollezioneFinestre.SetTags(nomedb, "pavimenti", percorso, dati.Item("pav"))
-            Ris = True
+            If Err.Number = 0 Then Ris = True
         End If
         Return Ris
     End Function
