@@ -344,9 +344,9 @@ Partial Class ctrSELEZIONE_Strutture
                     zz = CTIR15_bis.E_ZONA_CLIMATICA.CD
             End Select
 
-            ' 1985 itself, and any later year, uses the 1986–1991 band. Every year before 1985,
-            ' including those before 1976, uses the 1976–1985 band.
-            If Archivi.ClGlobal.prog.AnnoCostruzione < 1985 Then
+            ' Any year after 1985 uses the 1986–1991 band. 1985 and every year before it,
+            ' including those before 1976, use the 1976–1985 band.
+            If Archivi.ClGlobal.prog.AnnoCostruzione <= 1985 Then
                 xx = CTIR15_bis.E_ANNI.ANNI_1976_1985
             Else
                 xx = CTIR15_bis.E_ANNI.ANNI_1986_1991
@@ -399,10 +399,18 @@ Partial Class ctrSELEZIONE_Strutture
                     gg = CTIR15_bis.CreaPrecalcolata(CTIR15_bis.E_TIPO_PROSPETTO6.STRUTTURE_COIBENTATE, zz, xx, spessore)
             End Select
 
+            If gg Is Nothing Then
+                MsgBox("Impossibile creare l'elemento precalcolato.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
+
             ' Year and municipality are set before writeOnDB so they are stored with the record.
             gg.Anno_Struttura = Archivi.ClGlobal.prog.AnnoCostruzione
             gg.Comune_Archivio = Archivi.ClGlobal.prog.Comune
-            gg.writeOnDB(Archivi.ClGlobal.File_DB, False, False, Nothing)
+            If Not gg.writeOnDB(Archivi.ClGlobal.File_DB, False, False, Nothing) Then
+                MsgBox("Impossibile creare l'elemento precalcolato.", MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
             ' The project tree is reloaded first so the new node exists when AggiornaVisual looks
             ' for it. Its key has the prefix + id + "R" form read by FromNodeToElement, and the id
             ' is read after writeOnDB.
