@@ -47,6 +47,9 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
 #Region "ArchivoGenerale"
 
+    ' Set when a search starts while the worker is still busy; its completion starts it again.
+    Private riavviaOpache, riavviaSerr, riavviaPonti, riavviaPrecal As Boolean
+
     ''' <summary>
     ''' Builds a tree node in the normal style, registers its name and creates its folders.
     ''' </summary>
@@ -72,6 +75,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
     End Sub
 
     Private Sub WorkerOpache_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerOpache.RunWorkerCompleted
+        If riavviaOpache Then
+            riavviaOpache = False
+            WorkerOpache.RunWorkerAsync()
+            Exit Sub
+        End If
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         finitoOpache = True
         Finito()
     End Sub
@@ -82,6 +94,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
     End Sub
 
     Private Sub WorkerSerr_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerSerr.RunWorkerCompleted
+        If riavviaSerr Then
+            riavviaSerr = False
+            WorkerSerr.RunWorkerAsync()
+            Exit Sub
+        End If
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         finitoSerr = True
         Finito()
     End Sub
@@ -93,6 +114,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
     End Sub
 
     Private Sub WorkerPonti_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerPonti.RunWorkerCompleted
+        If riavviaPonti Then
+            riavviaPonti = False
+            WorkerPonti.RunWorkerAsync()
+            Exit Sub
+        End If
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         finitoPonti = True
         Finito()
     End Sub
@@ -103,6 +133,15 @@ Partial Friend Class ctrSELEZIONE_Strutture
     End Sub
 
     Private Sub WorkerPrecal_RunWorkerCompleted(sender As Object, e As ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerPrecal.RunWorkerCompleted
+        If riavviaPrecal Then
+            riavviaPrecal = False
+            WorkerPrecal.RunWorkerAsync()
+            Exit Sub
+        End If
+        If e.Error IsNot Nothing Then
+            MsgBox(e.Error.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         finitoPrecal = True
         Finito()
     End Sub
@@ -136,13 +175,14 @@ Partial Friend Class ctrSELEZIONE_Strutture
         ' The four loads run in parallel and each completion calls Finito; only the last one to
         ' end fills the tree.
         If async Then
-            WorkerOpache.RunWorkerAsync()
-            WorkerSerr.RunWorkerAsync()
-            WorkerPonti.RunWorkerAsync()
-            WorkerPrecal.RunWorkerAsync()
+            If WorkerOpache.IsBusy Then riavviaOpache = True Else WorkerOpache.RunWorkerAsync()
+            If WorkerSerr.IsBusy Then riavviaSerr = True Else WorkerSerr.RunWorkerAsync()
+            If WorkerPonti.IsBusy Then riavviaPonti = True Else WorkerPonti.RunWorkerAsync()
+            If WorkerPrecal.IsBusy Then riavviaPrecal = True Else WorkerPrecal.RunWorkerAsync()
         Else
             ' Loads run one after another on the calling thread, then Finito runs once with every
-            ' flag set.
+            ' flag set if none of them failed.
+            Err.Clear()
             elencoOpache = New clCollezioneOpache()
             elencoOpache.RetrieveFromDBFast(Strumenti.Programma.Nome_db, 1000, 10, txtCercaGenerale.Text, SoloPreferite)
             finitoOpache = True
@@ -159,6 +199,11 @@ Partial Friend Class ctrSELEZIONE_Strutture
             elencoPrecal.RetrieveFromDB(Strumenti.Programma.Nome_db, Archivi.ClGlobal.prog, Archivi.ClGlobal.folderTemp, 10, txtCercaGenerale.Text, SoloPreferite, False)
             finitoPrecal = True
 
+            If Err.Number <> 0 Then
+                finitoOpache = False
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+                Exit Sub
+            End If
             Finito()
         End If
 
