@@ -360,7 +360,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                                                                           CInt(tmpidRef))
             ' Only the "Struttura" tag sets EliminaStruttura. "Soffitti" shares the opaque key but
             ' skips this step. Defaults are created first, then the values are read from the
-            ' project database for this id and written to File_DB under the same id.
+            ' project database for this id and written to the archive under the new id.
             If EliminaStruttura Then
                 pCondizioniContornoPerGlaser.CreaCCDiDefault()
                 ' This strips every "A" and "R" rather than only the last character, e.g. "KS42R"
@@ -368,8 +368,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Dim s As String = Mid(dropNode.Name, 3)
                 s = Replace(s, "A", "")
                 s = Replace(s, "R", "")
-                pCondizioniContornoPerGlaser.RetrieveFromId(Programma.Nome_db, CInt(s), Nothing)
-                pCondizioniContornoPerGlaser.WriteOnDb(File_DB, CInt(s))
+                pCondizioniContornoPerGlaser.RetrieveFromId(File_DB, CInt(s), Nothing)
+                pCondizioniContornoPerGlaser.WriteOnDb(Programma.Nome_db, newID)
             End If
 
             ' This uses the same format TrovaElementoArchivioGenerale searches for, e.g. tbOPACA &
@@ -480,14 +480,14 @@ Partial Friend Class ctrSELEZIONE_Strutture
         On Error Resume Next
         Dim dbProj As String = Programma.Nome_dbRelazioneCorrente(folder)
         ' The table name is compared in lower case, so "Struttura" and "struttura" both match.
-        ' Names not listed, such as "soffitti", delete nothing. idElemento goes through CInt, and
+        ' Names not listed delete nothing. idElemento goes through CInt, and
         ' under On Error Resume Next any error, including an overflow, is skipped silently.
         Select Case Tabella.ToLower
             Case "pontitermici"
                 clCollezionePontiTermici.Elimina(dbProj, CInt(idElemento), False, Nothing)
             Case "finestre"
                 clCollezioneFinestre.Elimina(dbProj, CInt(idElemento), Nothing)
-            Case "struttura"
+            Case "struttura", "soffitti"
                 clCollezioneOpache.Elimina(dbProj, CInt(idElemento), Nothing)
             Case "precalcolate"
                 clCollezionePrecalcolate.Elimina(dbProj, CInt(idElemento), Nothing)
