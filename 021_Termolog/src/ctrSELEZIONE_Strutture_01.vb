@@ -494,8 +494,8 @@ Partial Friend Class ctrSELEZIONE_Strutture
             Case frmTermolog.E_QUALE_STRUTTURA.E_GENERICA
                 Albero.Nodes(0).EnsureVisible()
             Case frmTermolog.E_QUALE_STRUTTURA.E_COPERTURA
-                Albero.Nodes(chiaveCOPERTURA).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiaveCOPERTURA).Nodes(0)
+                Albero.Nodes(0).Nodes(chiaveCOPERTURA).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiaveCOPERTURA).Nodes(0)
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PARETE
                 Albero.Nodes(0).EnsureVisible()
@@ -507,22 +507,22 @@ Partial Friend Class ctrSELEZIONE_Strutture
             Case frmTermolog.E_QUALE_STRUTTURA.E_PAVIMENTO
 
 
-                Albero.Nodes(chiavePAVIMENTO).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiavePAVIMENTO).Nodes(0)
+                Albero.Nodes(0).Nodes(chiavePAVIMENTO).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiavePAVIMENTO).Nodes(0)
             Case frmTermolog.E_QUALE_STRUTTURA.E_SOFFITTO
-                Albero.Nodes(chiaveSOFFITTO).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiaveSOFFITTO).Nodes(0)
+                Albero.Nodes(0).Nodes(chiaveSOFFITTO).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiaveSOFFITTO).Nodes(0)
             Case frmTermolog.E_QUALE_STRUTTURA.E_PORTA
-                Albero.Nodes(chiavePORTA).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiavePORTA).Nodes(0)
+                Albero.Nodes(0).Nodes(chiavePORTA).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiavePORTA).Nodes(0)
             Case frmTermolog.E_QUALE_STRUTTURA.E_CASSONETTO
-                Albero.Nodes(chiaveCASSONETTO).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiaveCASSONETTO).Nodes(0)
+                Albero.Nodes(0).Nodes(chiaveCASSONETTO).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiaveCASSONETTO).Nodes(0)
 
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_FINESTRA
-                Albero.Nodes(chiaveFINESTRA).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiaveFINESTRA).Nodes(0)
+                Albero.Nodes(0).Nodes(chiaveFINESTRA).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiaveFINESTRA).Nodes(0)
 
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_STRU_VS_TERRENO
@@ -530,22 +530,22 @@ Partial Friend Class ctrSELEZIONE_Strutture
                 Albero.SelectedNode = Albero.Nodes(chiaveSTRUVSTERRENO).Nodes(0)
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PONTE
-                Albero.Nodes(chiavePONTE).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiavePONTE).Nodes(0)
+                Albero.Nodes(0).Nodes(chiavePONTE).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiavePONTE).Nodes(0)
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_PRECALCOLATA
-                Albero.Nodes(chiavePARETE).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiavePARETE).Nodes(0)
+                Albero.Nodes(0).Nodes(chiavePARETE).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiavePARETE).Nodes(0)
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_ELEMENTO_TRASPARENTE
-                Albero.Nodes(chiaveVETRO).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiaveVETRO).Nodes(0)
+                Albero.Nodes(0).Nodes(chiaveVETRO).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiaveVETRO).Nodes(0)
 
             Case frmTermolog.E_QUALE_STRUTTURA.E_MATERIALE
 
             Case 1000
-                Albero.Nodes(chiaveVETRO).EnsureVisible()
-                Albero.SelectedNode = Albero.Nodes(chiaveVETRO).Nodes(0)
+                Albero.Nodes(0).Nodes(chiaveVETRO).EnsureVisible()
+                Albero.SelectedNode = Albero.Nodes(0).Nodes(chiaveVETRO).Nodes(0)
 
         End Select
 
