@@ -63,7 +63,7 @@ Public Class ctrSI_ScegliUI
         If listaUI Is Nothing OrElse listaUI.Count = 0 Then Exit Sub
         AdvTree1.CheckedNodes.Clear()
         For Each GUID As String In listaUI
-            Dim nodo As DevComponents.AdvTree.Node = AdvTree1.FindNodeByName(GUID)
+            Dim nodo As DevComponents.AdvTree.Node = AdvTree1.FindNodeByName("U|" & GUID)
             If (nodo Is Nothing) Then Continue For
             nodo.Checked = True
         Next
@@ -298,6 +298,8 @@ Public Class ctrSI_ScegliUI
                     ' built but no checks are restored.
                     zone = Newtonsoft.Json.JsonConvert.DeserializeObject(su, zone.GetType)
                     If zone IsNot Nothing Then
+                        ' The guard stops each zone check from cascading to all its systems.
+                        AdvTree1.Tag = "A"
                         For Each kvp_il As KeyValuePair(Of Integer, List(Of String)) In zone
                             ' Keys are zone ids, so they are mapped back to zone GUIDs to find the
                             ' node. Zones no longer present, or filtered out by GUIDUI, are
@@ -306,12 +308,11 @@ Public Class ctrSI_ScegliUI
                             If nodo_il Is Nothing Then Continue For
                             nodo_il.Checked = True
                             For Each s As String In kvp_il.Value
-                                ' The same system GUID appears under every zone it serves. This
-                                ' whole-tree search returns one node, not necessarily the one
-                                ' under this zone.
-                                nodo_il = AdvTree1.FindNodeByName("C|" & s)
-                                If nodo_il Is Nothing Then Continue For
-                                nodo_il.Checked = True
+                                ' The same system GUID appears under every zone it serves, so
+                                ' only the children of this zone are searched.
+                                For Each nodo_si As DevComponents.AdvTree.Node In nodo_il.Nodes
+                                    If nodo_si.Name = "C|" & s Then nodo_si.Checked = True
+                                Next
                             Next
                         Next
                     End If
@@ -322,6 +323,7 @@ Public Class ctrSI_ScegliUI
 
         Finally
             ' This runs in Finally so the tree is repainted even when the load fails midway.
+            AdvTree1.Tag = ""
             AdvTree1.EndUpdate()
         End Try
 
