@@ -381,7 +381,7 @@ Partial Public Class ctrSI_Schema
                     pDizionarioUI.Item(GUIDUI).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("P|" + pannello.GUID)))
                     pDizionarioUI.Item(GUIDUI).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("X" + pannello.GUID)))
 
-                    Dim GUIDPhv As String = "C|" + pannello.GUID
+                    Dim GUIDPhv As String = "P|" + pannello.GUID
                     pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.ChildCount - 1)
                     pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName(GUIDUI)))
                     pDizionarioCen.Item(GUIDPhv).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("U1|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)))
@@ -392,8 +392,8 @@ Partial Public Class ctrSI_Schema
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.ChildCount - 1)
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName(GUIDUI)))
                     pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("U1|" + ClGlobal.edificio.UnitàImmobiliari.Item(i).GUID)))
-                    pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("C|" + pannello.GUID)))
-                    pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("A" + pannello.GUID)))
+                    pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("P|" + pannello.GUID)))
+                    pDizionarioLink.Item(link.Name).Add(Diagram1.Model.GetChildIndex(Diagram1.Model.GetChildByName("X" + pannello.GUID)))
 
                     Dim ancoraPHVarrivo As Line = Diagram1.Model.GetChildByName("X" + pannello.GUID)
                     ancoraPHVarrivo.Ports.Item(1).Connect(link.TailEndPoint)
@@ -487,7 +487,7 @@ Partial Public Class ctrSI_Schema
 
         Dim OggettoSchema As BitmapNode = New BitmapNode(My.Resources.solare_fotovoltaico)
         ' The ratio is also handed back to the caller through ByRef.
-        ratio = My.Resources.schema_caldaia.Height / My.Resources.schema_boiler.Width
+        ratio = My.Resources.solare_fotovoltaico.Height / My.Resources.solare_fotovoltaico.Width
         ' Centres the icon in the strip. Its width is 0.8 * delta, so 40 for a 50-wide strip.
         OggettoSchema.PinPoint = New PointF(ox + wcr / 2 + delta / 2, oy)
         OggettoSchema.Size = New SizeF(0.8 * delta, 0.8 * delta * ratio)
