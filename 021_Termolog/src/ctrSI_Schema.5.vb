@@ -467,36 +467,39 @@ Partial Public Class ctrSI_Schema
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clGeneratore_Biomassa
                                 pannello = New BitmapNode(My.Resources.schema_biomassa)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_biomassa.Width
+                                ia = My.Resources.schema_biomassa.Height / My.Resources.schema_biomassa.Width
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clTeleriscaldamento
                                 pannello = New BitmapNode(My.Resources.schema_teleriscaldamento)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_teleriscaldamento.Width
+                                ia = My.Resources.schema_teleriscaldamento.Height / My.Resources.schema_teleriscaldamento.Width
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clCogeneratori
                                 pannello = New BitmapNode(My.Resources.schema_cogeneratore)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_cogeneratore.Width
+                                ia = My.Resources.schema_cogeneratore.Height / My.Resources.schema_cogeneratore.Width
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clGeneratore_EnergiaElettrica
                                 pannello = New BitmapNode(My.Resources.schema_boiler)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_boiler.Width
+                                ia = My.Resources.schema_boiler.Height / My.Resources.schema_boiler.Width
 
                             Case Else
+                                pannello = Nothing
                                 Exit Select
 
                         End Select
 
                         ' The icon is pinned at the centre of the side box, on the same side
                         ' chosen above.
-                        If Not centraliCorr.Item(indice).Serve_H Then
-                            pannello.PinPoint = New PointF(X + larghezzaCen / 2.0F + altezzaPannelli / 2.0F, Y)
-                        Else
-                            pannello.PinPoint = New PointF(X - larghezzaCen / 2.0F - altezzaPannelli / 2.0F, Y)
-                        End If
+                        If pannello IsNot Nothing Then
+                            If Not centraliCorr.Item(indice).Serve_H Then
+                                pannello.PinPoint = New PointF(X + larghezzaCen / 2.0F + altezzaPannelli / 2.0F, Y)
+                            Else
+                                pannello.PinPoint = New PointF(X - larghezzaCen / 2.0F - altezzaPannelli / 2.0F, Y)
+                            End If
 
-                        pannello.Size = New SizeF(0.8 * altezzaPannelli, 0.8 * altezzaPannelli * ia)
-                        pannello.LineStyle.LineWidth = 0
-                        Diagram1.Model.AppendChild(pannello)
+                            pannello.Size = New SizeF(0.8 * altezzaPannelli, 0.8 * altezzaPannelli * ia)
+                            pannello.LineStyle.LineWidth = 0
+                            Diagram1.Model.AppendChild(pannello)
+                        End If
                     End If
 
                     'inserisco il pannello solare se la centrale ha relativo collegamento
@@ -711,39 +714,41 @@ Partial Public Class ctrSI_Schema
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clGeneratore_Biomassa
                                 pannello = New BitmapNode(My.Resources.schema_biomassa)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_biomassa.Width
+                                ia = My.Resources.schema_biomassa.Height / My.Resources.schema_biomassa.Width
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clTeleriscaldamento
                                 pannello = New BitmapNode(My.Resources.schema_teleriscaldamento)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_teleriscaldamento.Width
+                                ia = My.Resources.schema_teleriscaldamento.Height / My.Resources.schema_teleriscaldamento.Width
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clCogeneratori
                                 pannello = New BitmapNode(My.Resources.schema_cogeneratore)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_cogeneratore.Width
+                                ia = My.Resources.schema_cogeneratore.Height / My.Resources.schema_cogeneratore.Width
 
                             Case TypeOf centraliCorr.Item(indice).generatori_XML.Item(0) Is clGeneratore_EnergiaElettrica
                                 pannello = New BitmapNode(My.Resources.schema_boiler)
-                                ia = My.Resources.schema_caldaia.Height / My.Resources.schema_boiler.Width
+                                ia = My.Resources.schema_boiler.Height / My.Resources.schema_boiler.Width
 
                             Case Else
-
+                                pannello = Nothing
 
                         End Select
 
-                        pannello.PinPoint = New PointF(X + larghezzaCen / 2.0F + altezzaPannelli / 2.0F, Y)
-                        pannello.Size = New SizeF(0.8 * altezzaPannelli, 0.8 * altezzaPannelli * ia)
-                        pannello.LineStyle.LineWidth = 0
+                        If pannello IsNot Nothing Then
+                            pannello.PinPoint = New PointF(X + larghezzaCen / 2.0F + altezzaPannelli / 2.0F, Y)
+                            pannello.Size = New SizeF(0.8 * altezzaPannelli, 0.8 * altezzaPannelli * ia)
+                            pannello.LineStyle.LineWidth = 0
 
-                        ' The icon is locked here too. Clicking it cannot move it off the side
-                        ' box.
-                        pannello.EditStyle.AllowDelete = False
-                        pannello.EditStyle.AllowChangeHeight = False
-                        pannello.EditStyle.AllowChangeWidth = False
-                        pannello.EditStyle.AllowMoveX = False
-                        pannello.EditStyle.AllowMoveY = False
-                        pannello.EditStyle.AllowRotate = False
+                            ' The icon is locked here too. Clicking it cannot move it off the side
+                            ' box.
+                            pannello.EditStyle.AllowDelete = False
+                            pannello.EditStyle.AllowChangeHeight = False
+                            pannello.EditStyle.AllowChangeWidth = False
+                            pannello.EditStyle.AllowMoveX = False
+                            pannello.EditStyle.AllowMoveY = False
+                            pannello.EditStyle.AllowRotate = False
 
-                        Diagram1.Model.AppendChild(pannello)
+                            Diagram1.Model.AppendChild(pannello)
+                        End If
 
                     Else 'non ha generatori inseriti
 
