@@ -24,7 +24,7 @@ Partial Public Class ctrSI_Schema
     Public Sub stampaSuDOC()
 
         ' Under On Error Resume Next a failing step is skipped and the rest still runs, so
-        ' Process.Start is reached even if drawing or saving failed.
+        ' Process.Start is reached even if drawing failed, but not if saving failed.
         On Error Resume Next
 
         Dim bmp As New Bitmap(Diagram1.Width, Diagram1.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
@@ -48,7 +48,7 @@ Partial Public Class ctrSI_Schema
         Dim OCWordStile As New Syncfusion.DocIO.DLS.WCharacterStyle(dlsDoc)
         OCWordStile.CharacterFormat.Font = Programma.fontNuovo
         OCWordStile.Name = "Stile TERMOLOG"
-        dlsDoc.AddCharacterStyle(OCWordStile.Name)
+        dlsDoc.Styles.Add(OCWordStile)
 
         Dim wordSection As Syncfusion.DocIO.DLS.IWSection = dlsDoc.AddSection
         wordSection.PageSetup.Orientation = Syncfusion.DocIO.DLS.PageOrientation.Landscape
@@ -67,10 +67,13 @@ Partial Public Class ctrSI_Schema
 
         ' The export always uses the same file name in My Documents.
         Dim sPath As String = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "Schema_Impianto.doc")
+        Err.Clear()
         dlsDoc.Save(sPath, Syncfusion.DocIO.FormatType.Doc)
+        Dim bSalvato As Boolean = (Err.Number = 0)
+        myMetafile.Dispose()
 
         ' Process.Start opens the saved file with whatever application is associated with .doc.
-        Process.Start(sPath)
+        If bSalvato Then Process.Start(sPath)
 
     End Sub
 
@@ -120,7 +123,7 @@ Partial Public Class ctrSI_Schema
             NodeNoTipo = NodeNoTipo.Split("|")(1)
 
             Select Case True
-                Case evtArgs.Node.Name.StartsWith("C|")
+                Case evtArgs.Node.Name.StartsWith("C|") AndAlso evtArgs.Node.Name.Split("|").Length < 3
                     Tooltip = ClGlobal.edificio.CentraliTermiche.Find(NodeNoTipo).Nome
                     Cen_Guid = evtArgs.Node.Name
                 Case evtArgs.Node.Name.StartsWith("U|")
@@ -206,7 +209,7 @@ Partial Public Class ctrSI_Schema
             NodeNoTipo = NodeNoTipo.Split("|")(1)
 
             Select Case True
-                Case evtArgs.Node.Name.StartsWith("C|")
+                Case evtArgs.Node.Name.StartsWith("C|") AndAlso evtArgs.Node.Name.Split("|").Length < 3
                     Tooltip = ClGlobal.edificio.CentraliTermiche.Find(NodeNoTipo).Nome
                     Cen_Guid = evtArgs.Node.Name
                 Case evtArgs.Node.Name.StartsWith("U|")
@@ -289,7 +292,7 @@ Partial Public Class ctrSI_Schema
             NodeNoTipo = NodeNoTipo.Split("|")(1)
 
             Select Case True
-                Case evtArgs.Node.Name.StartsWith("C|")
+                Case evtArgs.Node.Name.StartsWith("C|") AndAlso evtArgs.Node.Name.Split("|").Length < 3
                     Tooltip = ClGlobal.edificio.CentraliTermiche.Find(NodeNoTipo).Nome
                     Cen_Guid = evtArgs.Node.Name
                     bVaiA = True
@@ -603,6 +606,7 @@ Partial Public Class ctrSI_Schema
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 Aggiorna()
             End If
+            .Dispose()
 
         End With
     End Sub
@@ -647,7 +651,7 @@ Partial Public Class ctrSI_Schema
         Dim guid As String = sender2.Split("|")(1)
 
         Select Case True
-            Case sender2.StartsWith("C|")
+            Case sender2.StartsWith("C|") AndAlso sender2.Split("|").Length < 3
                 RaiseEvent Elimina(sender2, New System.EventArgs)
             Case sender2.StartsWith("U|")
                 ' Units are not deleted here. The user is sent to the zones page instead.

@@ -361,7 +361,7 @@ Partial Public Class frmTermolog
     Private Sub ctrS2ISchema_Elimina(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctrSISchema.Elimina
         On Error Resume Next
         Dim IDC As String = sender.ToString
-        If IDC.StartsWith("C|") Then
+        If IDC.StartsWith("C|") AndAlso IDC.Split("|").Length < 3 Then
             Controlli_Istanzia_CENTRALI()
             TERMOLOG.Archivi.cl_CollezioneCentraleTermica.EliminaCentrale(IDC.Substring(2), Me.pEdificio, FolderTemp, progettoCorrente)
         ElseIf IDC.StartsWith("P|") Then
