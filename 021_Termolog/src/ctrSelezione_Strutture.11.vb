@@ -39,9 +39,9 @@ Partial Friend Class ctrSELEZIONE_Strutture
         Dim bTrovato As Boolean
         Dim daOCR As Boolean
         Dim tipoOCR As frmWizard_OCR.OCR_TIPO_IMPORT
-        ' Any failing statement is skipped and execution continues with the next one. This keeps
-        ' the autosave release at the end of the method reachable after an error in a dialog.
-        On Error Resume Next
+        ' A failing statement jumps to the handler at the end of the method, which reports the
+        ' error and keeps the autosave release reachable after an error in a dialog.
+        On Error GoTo Errore
         ' IIf evaluates both arguments, so both database names are read whatever Archivio is. True
         ' selects the general archive and False the project database.
         Dim sNome_db As String = IIf(Archivio, Strumenti.Programma.Nome_db, ClGlobal.File_DB)
@@ -109,22 +109,25 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
                 Statistica.Stat_HelpSelfService(ClGlobal.prog.moduloStat, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString, "Tabula_Avvio")
 
-                Dim f2 = New frmWizard_Tabula(Cosa, False, pathPdf, Nothing)
+                Using f2 As New frmWizard_Tabula(Cosa, False, pathPdf, Nothing)
                 ' Retry from the table wizard means falling back to OCR on the same file.
                 If f2.ShowDialog(pOwner) = DialogResult.Retry Then
 
                     Strumenti.Statistica.Stat_HelpSelfService(ClGlobal.prog.moduloStat, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString, "OCR_Avvio")
 
                     'mi lancia il ocr (PATH DEL PDF E TIPO DI STRUTTURA)
-                    Dim ff = New frmWizard_OCR(Cosa, False, tipoOCR, pathPdf)
-                    ff.ShowDialog(pOwner)
+                    Using ff As New frmWizard_OCR(Cosa, False, tipoOCR, pathPdf)
+                        ff.ShowDialog(pOwner)
+                    End Using
                 End If
+                End Using
 
             Else
                 Statistica.Stat_HelpSelfService(ClGlobal.prog.moduloStat, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong.ToString, "OCR_Avvio")
 
-                Dim ff = New frmWizard_OCR(Cosa, False, tipoOCR, pathPdf)
-                ff.ShowDialog(pOwner)
+                Using ff As New frmWizard_OCR(Cosa, False, tipoOCR, pathPdf)
+                    ff.ShowDialog(pOwner)
+                End Using
 
             End If
 
@@ -156,7 +159,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
         Select Case Cosa
             Case frmTermolog.E_QUALE_STRUTTURA.E_FINESTRA
-                Dim f = New frm_Finestra_PrecalcolataONuovavb(sNome_db)
+                Using f As New frm_Finestra_PrecalcolataONuovavb(sNome_db)
                 ' The template chooser is shown for the archive, or when the project already has
                 ' windows. With zero windows in the project, creation continues as if it had been
                 ' confirmed.
@@ -180,6 +183,7 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         End Using
                     End If
                 End If
+                End Using
                 item = tbFINESTRA
             Case frmTermolog.E_QUALE_STRUTTURA.E_PARETE
                 '20220523 protezione contro il bug di stranissima natura che impedisce l'apertura della parete
@@ -286,11 +290,11 @@ Partial Friend Class ctrSELEZIONE_Strutture
                         info.Arguments &= "nomedb=""" & IO.Path.Combine(ClGlobal.folderTemp, "relazione.rel") & """"
                         info.Arguments &= " esterno"
                     End If
-                    Dim oApp As New Process
-                    oApp = Process.Start(info)
+                    Dim oApp As Process = Process.Start(info)
                     ' Blocks this thread until the external editor closes. Its changes have to be
                     ' on disk before the tree is refreshed.
                     oApp.WaitForExit()
+                    oApp.Dispose()
                     oApp = Nothing
                     info = Nothing
                     ' The external editor reports no result, so a change is always assumed and
@@ -348,6 +352,10 @@ Partial Friend Class ctrSELEZIONE_Strutture
 
         ' Paired with the inhibition before the Select Case. It has to run on every path that set
         ' it.
+        CType(pOwner, frmTermolog).IO_AutoSave_InibisciTemporaneo(False)
+        Exit Sub
+Errore:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
         CType(pOwner, frmTermolog).IO_AutoSave_InibisciTemporaneo(False)
     End Sub
 
