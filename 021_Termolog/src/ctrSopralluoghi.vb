@@ -166,6 +166,7 @@ Public Class ctrSopralluoghi
         f.Sopralluogo = pIlSopralluogo
         If f.ShowDialog = DialogResult.OK Then
             Mostra()
+            pModificato = True
         End If
     End Sub
 
@@ -185,6 +186,7 @@ Public Class ctrSopralluoghi
             ' Rebuilding right after removal renumbers the tags of the remaining items.
             Sopralluoghi.Remove(CInt(i))
             Mostra()
+            pModificato = True
         End If
 
     End Sub
@@ -219,8 +221,14 @@ Public Class ctrSopralluoghi
 
         ' The report always goes to the same file in the temp folder, so any earlier copy is
         ' deleted and each print overwrites the last.
+        Err.Clear()
         If IO.File.Exists(nomeFile) Then
             IO.File.Delete(nomeFile)
+        End If
+        If Err.Number <> 0 Then
+            Cursor = Cursors.Default
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Exit Sub
         End If
 
         Dim oStampa As New clStampaSopralluogo
@@ -230,6 +238,10 @@ Public Class ctrSopralluoghi
         oStampa = Nothing
 
         Cursor = Cursors.Default
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Exit Sub
+        End If
         StampaGenerica.ApriFile(nomeFile, False, False)
 
     End Sub
