@@ -235,6 +235,7 @@ Public Class ctrStruttureLista
         If listStrutture.Count = 0 Then Return True
 
         Dim dbname As String = ClGlobal.File_DB
+        Err.Clear()
         Select Case Me.cmbStrutture.SelectedIndex
             Case 0
                 newCodice = "Struttura"
@@ -254,6 +255,7 @@ Public Class ctrStruttureLista
         End Select
 
         clDati.AggiornaStrutture(ClGlobal.folderTemp, ClGlobal.prog, Nothing)
+        If Err.Number <> 0 Then Return False
 
         ' Set only after at least one changed row has been written.
         Me.NomiModificati = True
@@ -303,7 +305,7 @@ Public Class ctrStruttureLista
                     DescrizioniPresenti.Add(Me.gridStrutture(i, 2).Text.Trim)
                 Else
                     gridStrutture(i, 2).BackColor = Color.Orange
-                    gridStrutture(i, 2).CellTipText = "Codice doppio"
+                    gridStrutture(i, 2).CellTipText = "Descrizione doppia"
                     nonErrore = False
                     descErrore = "descrizione doppia"
                 End If
