@@ -180,7 +180,7 @@ Public Class ctrSuperCombo
             sU = "0"
             sS = "0"
             ' With three cells, Cells(1) gives U and Cells(2) gives thickness. With two cells,
-            ' Cells(1) feeds the thickness key and U stays "0". Only the text after "=" is kept,
+            ' Cells(1) feeds the U key and thickness stays "0". Only the text after "=" is kept,
             ' for example "U=0.35" becomes "0.35".
             Select Case Nodes(I).Cells.Count
                 Case 3
@@ -191,8 +191,8 @@ Public Class ctrSuperCombo
                     If sU.Contains("=") Then sU = sU.Substring(sU.IndexOf("=") + 1)
 
                 Case 2
-                    sS = Nodes(I).Cells(1).Text
-                    If sS.Contains("=") Then sS = sS.Substring(sS.IndexOf("=") + 1)
+                    sU = Nodes(I).Cells(1).Text
+                    If sU.Contains("=") Then sU = sU.Substring(sU.IndexOf("=") + 1)
             End Select
             elencoSupport.Add(New clNodoConProp(Nodes(I).Text, sS, sU, I))
         Next
