@@ -357,13 +357,13 @@ Partial Public Class ctrTabConfronta
                         ' Battery cost is moved out of the photovoltaic cost, and the VAT is split
                         ' in proportion. Example: CostoMiTE 20000 with 2 batteries at 3000 gives
                         ' 6000 for batteries and 14000 for photovoltaic. The VAT is then split 70%
-                        ' photovoltaic and 30% batteries. CostoMiTE must be non-zero for this
-                        ' split.
+                        ' photovoltaic and 30% batteries. With CostoMiTE zero the whole VAT stays
+                        ' with the photovoltaic.
                         Dim costoBatteria As Single = pstit.CostoIntervento.CostoElemento * pstit.NumeroBatterie
 
                         pProgettoCorrente.InterventiProgetto.InstallazioneFotovoltaico = True
                         pProgettoCorrente.InterventiProgetto.InstallazioneFotovoltaico_Costo += (pstit.CostoIntervento.CostoMiTE - costoBatteria)
-                        pProgettoCorrente.InterventiProgetto.InstallazioneFotovoltaico_IVA += pstit.CostoIntervento.IVA * (pstit.CostoIntervento.CostoMiTE - costoBatteria) / pstit.CostoIntervento.CostoMiTE
+                        pProgettoCorrente.InterventiProgetto.InstallazioneFotovoltaico_IVA += If(pstit.CostoIntervento.CostoMiTE <> 0, pstit.CostoIntervento.IVA * (pstit.CostoIntervento.CostoMiTE - costoBatteria) / pstit.CostoIntervento.CostoMiTE, pstit.CostoIntervento.IVA)
                         pProgettoCorrente.InterventiProgetto.PotenzaFotovoltaico += PDC.out.Pnph
 
 
@@ -371,7 +371,7 @@ Partial Public Class ctrTabConfronta
 
                             pProgettoCorrente.InterventiProgetto.BatterieAccumulo = True
                             pProgettoCorrente.InterventiProgetto.BatterieAccumulo_Costo += costoBatteria
-                            pProgettoCorrente.InterventiProgetto.BatterieAccumulo_IVA += pstit.CostoIntervento.IVA * costoBatteria / pstit.CostoIntervento.CostoMiTE
+                            If pstit.CostoIntervento.CostoMiTE <> 0 Then pProgettoCorrente.InterventiProgetto.BatterieAccumulo_IVA += pstit.CostoIntervento.IVA * costoBatteria / pstit.CostoIntervento.CostoMiTE
                             pProgettoCorrente.InterventiProgetto.CapacitàBatterie += PDC.out.PnpBatt
                         End If
 

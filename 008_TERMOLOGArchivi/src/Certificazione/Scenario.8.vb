@@ -426,15 +426,22 @@ Partial Public Class Scenario
                             ' CostoMiTE 10000, costoBatt 4000 and IVA 2200 give the panels 6000
                             ' with IVA 1320, and the batteries 4000 with IVA 880.
                             Dim costoBatt As Single = Sostituzioni(i).CostoIntervento.CostoElemento * Sostituzioni(i).NumeroBatterie
-                            .CostiPerFotovoltaico.Add(New clCostoValutazione(CostoMiTE - costoBatt,
-                                                                            CostoAltri * (CostoMiTE - costoBatt) / CostoMiTE,
-                                                                            IVA * (CostoMiTE - costoBatt) / CostoMiTE,
-                                                                            Rimanenza * (CostoMiTE - costoBatt) / CostoMiTE))
+                            If CostoMiTE <> 0 Then
+                                .CostiPerFotovoltaico.Add(New clCostoValutazione(CostoMiTE - costoBatt,
+                                                                                CostoAltri * (CostoMiTE - costoBatt) / CostoMiTE,
+                                                                                IVA * (CostoMiTE - costoBatt) / CostoMiTE,
+                                                                                Rimanenza * (CostoMiTE - costoBatt) / CostoMiTE))
 
-                            .CostiPerBatterieFotovoltaico.Add(New clCostoValutazione(costoBatt,
-                                                                                    CostoAltri * costoBatt / CostoMiTE,
-                                                                                    IVA * costoBatt / CostoMiTE,
-                                                                                    Rimanenza * costoBatt / CostoMiTE))
+                                .CostiPerBatterieFotovoltaico.Add(New clCostoValutazione(costoBatt,
+                                                                                        CostoAltri * costoBatt / CostoMiTE,
+                                                                                        IVA * costoBatt / CostoMiTE,
+                                                                                        Rimanenza * costoBatt / CostoMiTE))
+                            Else
+                                ' With no CostoMiTE there is nothing to share out, so the other
+                                ' costs, IVA and remainder stay with the panels.
+                                .CostiPerFotovoltaico.Add(New clCostoValutazione(CostoMiTE - costoBatt, CostoAltri, IVA, Rimanenza))
+                                .CostiPerBatterieFotovoltaico.Add(New clCostoValutazione(costoBatt, 0, 0, 0))
+                            End If
 
                             .InterventoSuSolareFotovoltaico = True
                             ' The rated power and battery power of every photovoltaic replacement
