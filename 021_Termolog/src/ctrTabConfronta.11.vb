@@ -213,7 +213,12 @@ Partial Public Class ctrTabConfronta
             If pEdificio.UnitàImmobiliari.Count > 1 Then
                 If mostraFormSeNecessario Then
 
-                    If Not FormCed.ShowDialog = Windows.Forms.DialogResult.OK Then Return False
+                    If Not FormCed.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        ClCENED_Plus_2_0.CONFRONTA = False
+                        ClCENED_Plus_2_0.CONFRONTA_Scenario = False
+                        FormCed.Dispose()
+                        Return False
+                    End If
 
                     ' Remembered in the field so later calls without the dialog, and current-state
                     ' runs, reuse the same choice.
@@ -412,6 +417,7 @@ Partial Public Class ctrTabConfronta
         Application.DoEvents()
 
 
+        FormCed.Dispose()
         FormCed = Nothing
 
 
