@@ -31,11 +31,11 @@ Partial Public Class ctrTabConfronta
     ''' </summary>
     Public Sub Calcola_ProgettoEsterno(Progressobar As ProgressBarX, lblInfo As Label, ByRef Scenario As Termolog.Archivi.Certificazione.Scenario)
 
-        ' On Error Resume Next makes any failing statement fall through to the next one. The
-        ' File.Copy calls below that have no existence check therefore skip an entry missing from
-        ' the archive instead of stopping the import. Only the explicit File.Exists checks end the
-        ' import with an error.
-        On Error Resume Next
+        ' On Error GoTo sends any failing statement to the handler at the end. A missing file
+        ' there resumes at the next statement, so the File.Copy calls below that have no existence
+        ' check skip an entry missing from the archive instead of stopping the import. Any other
+        ' failure records a grave error and ends the import.
+        On Error GoTo ErroreImportazione
 
         ' This is taken from the user's selected scenario, not from the Scenario argument. Every
         ' glob and destination name below carries it, so it must be set before any of them.
@@ -521,6 +521,19 @@ Partial Public Class ctrTabConfronta
 
         sost = Nothing
         GestioneProblemi = Nothing
+        Exit Sub
+
+ErroreImportazione:
+        If TypeOf Err.GetException() Is FileNotFoundException Then Resume Next
+        If GestioneProblemi Is Nothing Then GestioneProblemi = New clGestioneProblematicheCalcolo
+        Dim erroreImport As New clErrore
+        erroreImport.Categoria = clErrore.E_CATEGORIA.ERRORE
+        erroreImport.Descrizione = "Errore durante l'importazione del progetto: " & Err.Description
+        erroreImport.Grave = True
+        erroreImport.ErroreDiCalcolo = True
+        erroreImport.Suggerimento = "Controlla il file di progetto selezionato e ripeti l'importazione"
+        GestioneProblemi.Add(erroreImport)
+        GestioneProblemi.SalvaXML(pFoldertemp, GUID_Selezionata, True)
 
     End Sub
 #End Region
