@@ -145,12 +145,12 @@ Partial Public Class ctrTabConfronta
                             pScenarioSelezionatoDallUtente.Sostituzioni(indice).Note = "La centrale dell'intervento non esiste più: elimina e ricrea l'intervento"
                         End If
 
-                        If GuidCentraleTermicaDaSostituire IsNot Nothing Then
+                        If GuidCentraleTermicaDaSostituire IsNot Nothing AndAlso GuidCentraleTermicaNuova IsNot Nothing Then
                             If GuidCentraleTermicaDaSostituire.Ibrida Then
                                 Dim CentraleVentilConvettoreDaSostituire As Termolog.Archivi.cl_CentraleTermica = pEdificio.CentraliTermiche.Find(GuidCentraleTermicaDaSostituire.GuidIbrida)
                                 Dim CentraleVentilConvettoreSostituente As Termolog.Archivi.cl_CentraleTermica = pEdificio.CentraliTermiche.Find(GuidCentraleTermicaNuova.GuidIbrida)
 
-                                If CentraleVentilConvettoreDaSostituire IsNot Nothing Then
+                                If CentraleVentilConvettoreDaSostituire IsNot Nothing AndAlso CentraleVentilConvettoreSostituente IsNot Nothing Then
                                     GUIDCentraleTermica_CENTRALETERMICA.Add(CentraleVentilConvettoreDaSostituire.GUID)
                                     SostituitoCentraleTermica_Autoproduzione.Add(CentraleVentilConvettoreSostituente.GUID)
 
