@@ -193,7 +193,7 @@ Partial Public Class ctrTabConfronta
     ''' </summary>
     Public Sub CalcolaIntervento2013_Legge90_SDF_Calcolato(ByRef Scenario As TERMOLOG.Archivi.Certificazione.Scenario)
 
-        On Error Resume Next
+        On Error GoTo 0
 
         Dim GUID_SCENARIO = GetGUID_Legge90()
 
@@ -274,9 +274,9 @@ Partial Public Class ctrTabConfronta
             End If
 
             ' The images are disposed only after every save that uses them has run.
-            prima.Dispose()
+            If prima IsNot Nothing Then prima.Dispose()
             prima = Nothing
-            seconda.Dispose()
+            If seconda IsNot Nothing Then seconda.Dispose()
             seconda = Nothing
 
         End If
