@@ -108,17 +108,17 @@ Partial Public Class ctrTabConfronta
                         Dim CentraleNuova As Archivi.cl_CentraleTermica =
                             pEdificio.CentraliTermiche.Find(LaSostit.GUIDCentraleNuova)
 
-                        ' For a hybrid central, its linked central is queued as an extra pair with
-                        ' the same generator and plant states. Both halves are then swapped, and
-                        ' restored, together.
+                        ' For a hybrid central whose new central also has a linked central, the
+                        ' linked centrals are queued as an extra pair with the same generator and
+                        ' plant states. Both halves are then swapped, and restored, together.
                         If CentraleVecchia IsNot Nothing AndAlso CentraleVecchia.Ibrida Then
                             Dim CentraleVecchia_Sitermico As Archivi.cl_CentraleTermica =
                                 pEdificio.CentraliTermiche.Find(CentraleVecchia.GuidIbrida)
 
                             Dim CentraleNuova_Sitermico As Archivi.cl_CentraleTermica =
-                                pEdificio.CentraliTermiche.Find(CentraleNuova.GuidIbrida)
+                                If(CentraleNuova Is Nothing, Nothing, pEdificio.CentraliTermiche.Find(CentraleNuova.GuidIbrida))
 
-                            If CentraleVecchia_Sitermico IsNot Nothing Then
+                            If CentraleVecchia_Sitermico IsNot Nothing AndAlso CentraleNuova_Sitermico IsNot Nothing Then
                                 ListaCentraliDaSostituire.Add(CentraleVecchia_Sitermico.GUID)
                                 ListaCentraliNuove.Add(CentraleNuova_Sitermico.GUID)
 
@@ -585,19 +585,19 @@ Partial Public Class ctrTabConfronta
     ''' scenarios.
     ''' </summary>
     Private Sub MotoreOrario_Evaluate()
-        On Error Resume Next
-
         AddHandler MotoreOrario.Inizio, AddressOf MotoreOrario_Inizio
         AddHandler MotoreOrario.StepCalcolo, AddressOf MotoreOrario_StepCalcolo
         AddHandler MotoreOrario.SettaDatiZona, AddressOf MotoreOrario_SettaDatiZona
         AddHandler MotoreOrario.Finito, AddressOf MotoreOrario_Finito
 
-        MotoreOrario.evaluate()
-
-        RemoveHandler MotoreOrario.Inizio, AddressOf MotoreOrario_Inizio
-        RemoveHandler MotoreOrario.StepCalcolo, AddressOf MotoreOrario_StepCalcolo
-        RemoveHandler MotoreOrario.SettaDatiZona, AddressOf MotoreOrario_SettaDatiZona
-        RemoveHandler MotoreOrario.Finito, AddressOf MotoreOrario_Finito
+        Try
+            MotoreOrario.evaluate()
+        Finally
+            RemoveHandler MotoreOrario.Inizio, AddressOf MotoreOrario_Inizio
+            RemoveHandler MotoreOrario.StepCalcolo, AddressOf MotoreOrario_StepCalcolo
+            RemoveHandler MotoreOrario.SettaDatiZona, AddressOf MotoreOrario_SettaDatiZona
+            RemoveHandler MotoreOrario.Finito, AddressOf MotoreOrario_Finito
+        End Try
     End Sub
 
     Private Sub MotoreOrario_Finito()
