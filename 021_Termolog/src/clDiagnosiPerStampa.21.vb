@@ -384,13 +384,14 @@ Partial Public Class clDiagnosiPerStampa
     ''' Annulla button can't end it. Marquee mode is used because no progress fraction is given.
     ''' </summary>
     Private Sub mostraProgressThread()
-        Dim fr As New frmStatus
-        fr.Stato = "Stampa in corso..."
-        fr.StatoVisibile = True
-        fr.AnnullaAbilitato = False
-        fr.RendiMarquee()
-        fr.BringToFront()
-        fr.ShowDialog()
+        Using fr As New frmStatus
+            fr.Stato = "Stampa in corso..."
+            fr.StatoVisibile = True
+            fr.AnnullaAbilitato = False
+            fr.RendiMarquee()
+            fr.BringToFront()
+            fr.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>

@@ -483,13 +483,14 @@ Partial Public Class ctrTabConfronta
     ''' disabled, so the form must be closed from code.
     ''' </summary>
     Private Sub mostraProgressThread()
-        Dim form2 As New frmStatus
-        form2.Stato = "Stampa in corso..."
-        form2.StatoVisibile = True
-        form2.AnnullaAbilitato = False
-        form2.RendiMarquee()
-        form2.BringToFront()
-        form2.ShowDialog()
+        Using form2 As New frmStatus
+            form2.Stato = "Stampa in corso..."
+            form2.StatoVisibile = True
+            form2.AnnullaAbilitato = False
+            form2.RendiMarquee()
+            form2.BringToFront()
+            form2.ShowDialog()
+        End Using
     End Sub
 
 
