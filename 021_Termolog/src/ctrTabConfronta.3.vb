@@ -110,12 +110,13 @@ Partial Public Class ctrTabConfronta
         initForm() 'inizializzo il form
 
         ' These assignments come after initForm. Anything initForm reads from pGUID, pEdificio,
-        ' pProgettoCorrente or pFoldertemp still sees the field initializers, including pScenari,
-        ' which is built there.
+        ' pProgettoCorrente or pFoldertemp still sees the field initializers. pScenari, which is
+        ' built there, is built again below from the assigned values.
         pGUID = _GUID
         pEdificio = _Edificio
         pProgettoCorrente = _progettoCorrente
         pFoldertemp = folder
+        pScenari = New Scenari(GUID_Selezionata, pFoldertemp)
 
         ' The child controls must load after the fields above are set, because they receive
         ' pEdificio, pProgettoCorrente and pFoldertemp.
