@@ -50,8 +50,11 @@ Partial Public Class ctrTabConfronta
         pScenari.Carica(Legge90, "")
     End Sub
     Public Sub Scenari_Salva(ByVal Legge90 As Boolean)
-        On Error Resume Next
-        pScenari.Salva(Legge90)
+        Try
+            pScenari.Salva(Legge90)
+        Catch ex As Exception
+            MsgBox("Errore nel salvataggio degli scenari: " & ex.Message, vbExclamation, My.Resources.Attenzione)
+        End Try
     End Sub
 
     Private Function nomeScenarioIntervento(ByVal maiuscolo As Boolean) As String
@@ -159,47 +162,48 @@ Partial Public Class ctrTabConfronta
         On Error Resume Next
         If CheckDemo() Then Return Nothing
 
-        Dim newScenario As New frmConfronta_Scenario(GUID_Selezionata)
-        newScenario.Diagnosi = Me.Diagnosi
-        newScenario.Scenari = pScenari
-        ' With no choice made, interventoScelto is the enum's zero value. The reference and
-        ' TermoDinamico types are never set on the dialog's scenario here.
-        If interventoScelto <> Nothing AndAlso interventoScelto <> Scenario.E_TIPO_REN.COLLETTIVO AndAlso interventoScelto <> Scenario.E_TIPO_REN.DINAMICO Then
-            newScenario.Scenario.TipoDiIntervento = interventoScelto
-            ' A custom scenario always gets a superbonus variant replacement, whatever Tipo was
-            ' passed.
-            If (interventoScelto = Scenario.E_TIPO_REN.PROGETTO) Then
-                Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
+        Using newScenario As New frmConfronta_Scenario(GUID_Selezionata)
+            newScenario.Diagnosi = Me.Diagnosi
+            newScenario.Scenari = pScenari
+            ' With no choice made, interventoScelto is the enum's zero value. The reference and
+            ' TermoDinamico types are never set on the dialog's scenario here.
+            If interventoScelto <> Nothing AndAlso interventoScelto <> Scenario.E_TIPO_REN.COLLETTIVO AndAlso interventoScelto <> Scenario.E_TIPO_REN.DINAMICO Then
+                newScenario.Scenario.TipoDiIntervento = interventoScelto
+                ' A custom scenario always gets a superbonus variant replacement, whatever Tipo was
+                ' passed.
+                If (interventoScelto = Scenario.E_TIPO_REN.PROGETTO) Then
+                    Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE
+                End If
             End If
-        End If
 
-        ' -1 means no replacement. Otherwise one replacement is added at index 0 and set up for
-        ' the chosen type: opaque structure for envelope, area change for volume.
-        If Tipo <> -1 Then
-            newScenario.Scenario.Sostituzioni.Add(New Sostituzione)
-            newScenario.Scenario.Sostituzioni(0).Tipo = Tipo
-            If interventoScelto = Scenario.E_TIPO_REN.REN1 Then
-                newScenario.Scenario.Sostituzioni(0).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
+            ' -1 means no replacement. Otherwise one replacement is added at index 0 and set up for
+            ' the chosen type: opaque structure for envelope, area change for volume.
+            If Tipo <> -1 Then
+                newScenario.Scenario.Sostituzioni.Add(New Sostituzione)
+                newScenario.Scenario.Sostituzioni(0).Tipo = Tipo
+                If interventoScelto = Scenario.E_TIPO_REN.REN1 Then
+                    newScenario.Scenario.Sostituzioni(0).TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PARETE
+                End If
+                If interventoScelto = Scenario.E_TIPO_REN.REN2 Then
+                    newScenario.Scenario.Sostituzioni(0).CambiaArea = True
+                End If
             End If
-            If interventoScelto = Scenario.E_TIPO_REN.REN2 Then
-                newScenario.Scenario.Sostituzioni(0).CambiaArea = True
+            newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
+            ' Variante is true only for a superbonus variant.
+            newScenario.Scenario.Variante = (Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE)
+            newScenario.chkScenarioScelto192_IncludiAPE90.Visible = False
+            If newScenario.ShowDialog() = DialogResult.OK Then
+                pScenari.Add(newScenario.Scenario)
+                Me.Scenari_NuovoProgetto(newScenario.Scenario)
+                Me.AggiornaScenariInsieme()
+                Scenari_Mostra(False)
+                ' Selects the node of the last scenario in pScenari, which is the one just added.
+                AlberoCorrente.SelectedNode = AlberoCorrente.FindNodeByName(pScenari(pScenari.Count - 1).GUID)
+                AlberoCorrente.SelectedNode.EnsureVisible()
+                Me.Scenario_CalcoloAuto()
+                Return newScenario.Scenario
             End If
-        End If
-        newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
-        ' Variante is true only for a superbonus variant.
-        newScenario.Scenario.Variante = (Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_VARIANTE)
-        newScenario.chkScenarioScelto192_IncludiAPE90.Visible = False
-        If newScenario.ShowDialog() = DialogResult.OK Then
-            pScenari.Add(newScenario.Scenario)
-            Me.Scenari_NuovoProgetto(newScenario.Scenario)
-            Me.AggiornaScenariInsieme()
-            Scenari_Mostra(False)
-            ' Selects the node of the last scenario in pScenari, which is the one just added.
-            AlberoCorrente.SelectedNode = AlberoCorrente.FindNodeByName(pScenari(pScenari.Count - 1).GUID)
-            AlberoCorrente.SelectedNode.EnsureVisible()
-            Me.Scenario_CalcoloAuto()
-            Return newScenario.Scenario
-        End If
+        End Using
         Return Nothing
     End Function
 
@@ -269,23 +273,24 @@ Partial Public Class ctrTabConfronta
     Private Sub Selezionato_Sostituzione_Generazione_2014(ByVal GUID_CT_Da_Sostituire As String)
         On Error Resume Next
 
-        Dim newScenario As New frmConfronta_Scenario(GUID_Selezionata)
-        newScenario.Diagnosi = Me.Diagnosi
-        newScenario.Scenari = pScenari
-        Dim NuovaSostituzione As New Sostituzione
-        NuovaSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
-        ' The new scenario starts with one component replacement bound to the generator to be
-        ' replaced.
-        NuovaSostituzione.GUIDCentraleDaSostuire = GUID_CT_Da_Sostituire
-        newScenario.Scenario.Sostituzioni.Add(NuovaSostituzione)
-        newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
-        If newScenario.ShowDialog() = DialogResult.OK Then
-            pScenari.Add(newScenario.Scenario)
-            Me.AggiornaScenariInsieme()
-            Scenari_Mostra(False)
-            AlberoCorrente.SelectedNode = AlberoCorrente.FindNodeByName(pScenari(pScenari.Count - 1).GUID)
-            AlberoCorrente.SelectedNode.EnsureVisible()
-        End If
+        Using newScenario As New frmConfronta_Scenario(GUID_Selezionata)
+            newScenario.Diagnosi = Me.Diagnosi
+            newScenario.Scenari = pScenari
+            Dim NuovaSostituzione As New Sostituzione
+            NuovaSostituzione.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA
+            ' The new scenario starts with one component replacement bound to the generator to be
+            ' replaced.
+            NuovaSostituzione.GUIDCentraleDaSostuire = GUID_CT_Da_Sostituire
+            newScenario.Scenario.Sostituzioni.Add(NuovaSostituzione)
+            newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
+            If newScenario.ShowDialog() = DialogResult.OK Then
+                pScenari.Add(newScenario.Scenario)
+                Me.AggiornaScenariInsieme()
+                Scenari_Mostra(False)
+                AlberoCorrente.SelectedNode = AlberoCorrente.FindNodeByName(pScenari(pScenari.Count - 1).GUID)
+                AlberoCorrente.SelectedNode.EnsureVisible()
+            End If
+        End Using
     End Sub
     Private Sub Selezionato_Sostituzione_UTA(ByVal guidUTA As String, ByVal nomeUTA As String)
         On Error Resume Next
@@ -295,19 +300,20 @@ Partial Public Class ctrTabConfronta
         NuovaSostituzione.Tipo = E_TIPO_SOSTITUZIONES.E_UTA
         NuovaSostituzione.GUIDCentraleDaSostuire = guidUTA
 
-        Dim newScenario As New frmConfronta_Scenario(pGUID)
-        newScenario.Diagnosi = Me.Diagnosi
+        Using newScenario As New frmConfronta_Scenario(pGUID)
+            newScenario.Diagnosi = Me.Diagnosi
 
-        newScenario.Scenari = pScenari
-        newScenario.Scenario.Sostituzioni.Add(NuovaSostituzione)
-        newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
-        If newScenario.ShowDialog() = DialogResult.OK Then
-            pScenari.Add(newScenario.Scenario)
-            Me.AggiornaScenariInsieme()
-            Scenari_Mostra(False)
-            AlberoCorrente.SelectedNode = AlberoCorrente.FindNodeByName(pScenari(pScenari.Count - 1).GUID)
-            AlberoCorrente.SelectedNode.EnsureVisible()
-        End If
+            newScenario.Scenari = pScenari
+            newScenario.Scenario.Sostituzioni.Add(NuovaSostituzione)
+            newScenario.Scenario.Dinamico = pProgettoCorrente.isDinamico
+            If newScenario.ShowDialog() = DialogResult.OK Then
+                pScenari.Add(newScenario.Scenario)
+                Me.AggiornaScenariInsieme()
+                Scenari_Mostra(False)
+                AlberoCorrente.SelectedNode = AlberoCorrente.FindNodeByName(pScenari(pScenari.Count - 1).GUID)
+                AlberoCorrente.SelectedNode.EnsureVisible()
+            End If
+        End Using
     End Sub
 
     Private Function UtenteHaSelezionatoUnoScenario(checkInterventi As Boolean) As Boolean
