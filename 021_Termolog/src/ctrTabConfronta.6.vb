@@ -110,7 +110,6 @@ Partial Public Class ctrTabConfronta
         Dim xSpesaCorrente As Single
 
         Dim n1 As DevComponents.AdvTree.Node
-        Dim c11 As DevComponents.AdvTree.Cell
 
         If Me.Diagnosi Then
             n1 = New Node("Spesa energetica dell'edificio")
@@ -121,6 +120,9 @@ Partial Public Class ctrTabConfronta
             n1.Style = pStileSenzabold
 
             n1.Cells.Add(New Cell(Me.SpesaBollette.ToString("N0")))
+            n1.Cells.Add(New Cell("-"))
+            n1.Cells.Add(New Cell("-"))
+            n1.Cells.Add(New Cell("-"))
             n1.Cells.Add(New Cell("-"))
             n1.Cells.Add(New Cell("-"))
             n1.Cells.Add(New Cell("-"))
@@ -150,8 +152,6 @@ Partial Public Class ctrTabConfronta
 
             AlberoCorrente.Nodes.Add(n1)
         End If
-
-        c11 = New Cell("-")
 
         Dim i As Integer = pScenari.Count - 1
 
@@ -208,14 +208,13 @@ Partial Public Class ctrTabConfronta
                 n1_2.Image = Archivi.My.Resources.incentivi_16
                 n1_2.ImageExpanded = Archivi.My.Resources.incentivi_16
 
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
-                n1_2.Cells.Add(c11)
+                n1_2.Cells.Add(New Cell("-"))
+                n1_2.Cells.Add(New Cell("-"))
+                n1_2.Cells.Add(New Cell("-"))
+                n1_2.Cells.Add(New Cell("-"))
+                n1_2.Cells.Add(New Cell("-"))
+                n1_2.Cells.Add(New Cell("-"))
+                n1_2.Cells.Add(New Cell("-"))
 
             Else
 
