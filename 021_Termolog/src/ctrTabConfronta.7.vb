@@ -327,6 +327,11 @@ Partial Public Class ctrTabConfronta
                 Calcola(E_COSA_CALCOLO.Scenario_selezionato, mostraRisultati, Normalizza)
                 TrovatoAlmenoUno = True
 
+                probleCalc.CaricaDaXML(pFoldertemp, GUID_Selezionata, True)
+                If probleCalc.HaErroriGraviDiCalcolo Then
+                    Exit For
+                End If
+
                 If EcoBonus Then
                     CtrRisultatiEcoBonus.HTML_CreaEcoBonus(pScenarioSelezionatoDallUtente, pGUID_SCENARIO_2013, GetGUID_Legge90, NomeUI)
 
@@ -518,7 +523,7 @@ Partial Public Class ctrTabConfronta
             End If
         End If
 
-        formTrm.IO_AutoSave_InibisciTemporaneo(True)
+        formTrm.IO_AutoSave_InibisciTemporaneo(False)
 
         probleCalc = Nothing
 
