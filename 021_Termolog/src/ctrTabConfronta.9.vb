@@ -203,7 +203,7 @@ Partial Public Class ctrTabConfronta
 
         ' A variant scenario is never duplicated; the method leaves here whatever node is
         ' selected.
-        If pScenari(idS).Variante Then
+        If idS >= 0 AndAlso pScenari(idS).Variante Then
             If idSost = -9999 And idS >= 0 Then
             ElseIf idSost >= 0 And idS >= 0 Then
             Else
