@@ -103,6 +103,7 @@ Public Class ctrTabConfrontaNew
     Public Sub selezionaQualcosa()
 
         ' Items(0) is the whole-building entry, added first in InitForm.
+        Me.TreeNavigator1.SelectedItem = Me.TreeNavigator1.Items(0)
         TreeMenuItem1_Click(Me.TreeNavigator1.Items(0), New EventArgs)
 
     End Sub
@@ -139,6 +140,7 @@ Public Class ctrTabConfrontaNew
         Dim FF As TERMOLOG.Archivi.Certificazione.Scenari = GetScenari(guid)
 
         Dim NodoCorrente As DevComponents.AdvTree.Node
+        If font1 IsNot Nothing Then font1.Dispose()
         font1 = New System.Drawing.Font("Segoe UI", 12.0F, System.Drawing.FontStyle.Regular)
         For i As Integer = 0 To FF.Count - 1
 
