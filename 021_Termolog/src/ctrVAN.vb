@@ -457,7 +457,7 @@ Public Class ctrVAN
 #Region "Control"
     Private Sub PanelGrafico_Paint(sender As Object, e As PaintEventArgs) Handles PanelGrafico.Paint
         ' Height - 1 keeps the separator line inside the panel's drawable area.
-        e.Graphics.DrawLine(New Pen(Color.Silver), 0, PanelGrafico.Height - 1, PanelGrafico.Width, PanelGrafico.Height - 1)
+        e.Graphics.DrawLine(Pens.Silver, 0, PanelGrafico.Height - 1, PanelGrafico.Width, PanelGrafico.Height - 1)
     End Sub
 
 
