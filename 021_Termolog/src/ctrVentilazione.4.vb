@@ -45,9 +45,9 @@ Partial Public Class ctrVentilazione
                 'comunque?
                 'Si - No
                 messPortataEstrElevata = False
-                ' Yes returns False with focus on the field; any other answer lets validation
+                ' No returns False with focus on the field; any other answer lets validation
                 ' continue.
-                If MsgBox(My.Resources.Il_valore_della_portata_di_est0, MsgBoxStyle.YesNo + MsgBoxStyle.Question, strTitolo) = MsgBoxResult.Yes Then
+                If MsgBox(My.Resources.Il_valore_della_portata_di_est0, MsgBoxStyle.YesNo + MsgBoxStyle.Question, strTitolo) = MsgBoxResult.No Then
                     txtqve_ext.Focus() : Exit Function
                 End If
             End If
@@ -67,7 +67,7 @@ Partial Public Class ctrVentilazione
                 'Si - No
                 messPortataImmElevata = False
 
-                If MsgBox(My.Resources.Il_valore_della_portata_di_imm0, MsgBoxStyle.YesNo + MsgBoxStyle.Question, strTitolo) = MsgBoxResult.Yes Then
+                If MsgBox(My.Resources.Il_valore_della_portata_di_imm0, MsgBoxStyle.YesNo + MsgBoxStyle.Question, strTitolo) = MsgBoxResult.No Then
                     txtqve_sup.Focus() : Exit Function
                 End If
             End If

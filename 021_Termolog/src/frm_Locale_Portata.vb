@@ -608,7 +608,7 @@ Public Class frm_Locale_Portata
                 txtqve_ext.Focus()
                 Exit Function
             ElseIf txtqve_ext.Text > vMax() Then
-                If MsgBox(My.Resources.Il_valore_della_portata_di_est0, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Titolo) = MsgBoxResult.Yes Then
+                If MsgBox(My.Resources.Il_valore_della_portata_di_est0, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Titolo) = MsgBoxResult.No Then
                     txtqve_ext.Focus()
                     Exit Function
                 End If
@@ -625,7 +625,7 @@ Public Class frm_Locale_Portata
                 txtqve_sup.Focus()
                 Exit Function
             ElseIf txtqve_sup.Text > vMax() Then
-                If MsgBox(My.Resources.Il_valore_della_portata_di_imm0, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Titolo) = MsgBoxResult.Yes Then
+                If MsgBox(My.Resources.Il_valore_della_portata_di_imm0, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, Titolo) = MsgBoxResult.No Then
                     txtqve_sup.Focus()
                     Exit Function
                 End If
