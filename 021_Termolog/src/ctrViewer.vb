@@ -22,10 +22,11 @@ Public Class ctrViewer
 
         If pctImmagine.Image Is Nothing Then
 
-            Dim sf As New StringFormat
-            sf.LineAlignment = System.Drawing.StringAlignment.Center
-            sf.Alignment = System.Drawing.StringAlignment.Center
-            e.Graphics.DrawString(My.Resources.immagine_non_presente, New Font("Tahoma", 8), Brushes.Silver, pctImmagine.Width / 2, pctImmagine.Height / 2, sf)
+            Using sf As New StringFormat, fnt As New Font("Tahoma", 8)
+                sf.LineAlignment = System.Drawing.StringAlignment.Center
+                sf.Alignment = System.Drawing.StringAlignment.Center
+                e.Graphics.DrawString(My.Resources.immagine_non_presente, fnt, Brushes.Silver, pctImmagine.Width / 2, pctImmagine.Height / 2, sf)
+            End Using
 
         End If
 
@@ -59,7 +60,7 @@ Public Class ctrViewer
         Application.DoEvents()
 
         ' Nothing also equals "" in VB, so a null name stops here too.
-        If pNomeFile = "" Then Exit Sub
+        If pNomeFile = "" Then PanelWait.Visible = False : Exit Sub
 
         lblFile.Text = System.IO.Path.GetFileName(pNomeFile)
 
