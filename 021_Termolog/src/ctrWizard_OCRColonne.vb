@@ -114,6 +114,7 @@ Public Class ctrWizard_OCRColonne
     End Sub
 
     Private WithEvents WorkerImportazione As System.ComponentModel.BackgroundWorker
+    Private riavviaOCR As Boolean = False
 
     Private Sub eseguiOCR()
 
@@ -125,6 +126,7 @@ Public Class ctrWizard_OCRColonne
         End If
         If Me.WorkerImportazione.IsBusy Then
             Me.WorkerImportazione.CancelAsync()
+            Me.riavviaOCR = True
         End If
 
         Me.btnAggiorna.Enabled = False
@@ -134,7 +136,7 @@ Public Class ctrWizard_OCRColonne
         Me.ProgressImporta.IsRunning = True
         RaiseEvent CaricamentoIniziato(Me, EventArgs.Empty)
 
-        Me.WorkerImportazione.RunWorkerAsync()
+        If Not Me.WorkerImportazione.IsBusy Then Me.WorkerImportazione.RunWorkerAsync()
 
     End Sub
 
@@ -541,10 +543,10 @@ Public Class ctrWizard_OCRColonne
                 End If
 
                 For row As Integer = startRow To Me.GridControl1.RowCount
-                    ' A row fails here only when both the conductivity and resistance columns are
-                    ' mapped and both are zero in this row.
-                    If indexColLambda <> 0 AndAlso Val(sitemaStringaNumerica(Me.GridControl1(row, indexColLambda).Text)) = 0 AndAlso
-                        indexColR <> 0 AndAlso Val(sitemaStringaNumerica(Me.GridControl1(row, indexColR).Text)) = 0 Then
+                    ' A row fails here when every mapped one of the conductivity and resistance
+                    ' columns is zero in this row.
+                    If (indexColLambda = 0 OrElse Val(sitemaStringaNumerica(Me.GridControl1(row, indexColLambda).Text)) = 0) AndAlso
+                        (indexColR = 0 OrElse Val(sitemaStringaNumerica(Me.GridControl1(row, indexColR).Text)) = 0) Then
                         'Uno tra conduttività o resistenza liminare devono essere presenti non escludenti
                         For col As Integer = 1 To Me.GridControl1.ColCount
                             Me.GridControl1(row, col).TextColor = Color.Red
@@ -606,8 +608,8 @@ Public Class ctrWizard_OCRColonne
         End If
 
         Dim _filename As String = System.IO.Path.Combine(Strumenti.Programma.Folder_INI, "configHeader.txt")
-        ' The file is opened for appending, so saving an existing name adds a second line; loading
-        ' uses the first matching line.
+        ' Any line with the same name is removed first, then the file is opened for appending.
+        Me.eliminaModello(nomeModello)
         Dim stream_writer As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(_filename, True)
         stream_writer.WriteLine(stringaConfig)
         stream_writer.Close()
@@ -844,6 +846,7 @@ Public Class ctrWizard_OCRColonne
         Next
 
         If valore = Me.GridControl1(riga, colonna).ChoiceList(2).ToString Then Me.colonnaTesto = colonna
+        If valore <> Me.GridControl1(riga, colonna).ChoiceList(2).ToString AndAlso Me.colonnaTesto = colonna Then Me.colonnaTesto = -1
 
         ' Only the name column stays text, with leading symbols stripped. Any other choice, "-"
         ' included, replaces every cell with its parsed number, and the original text is not kept
@@ -931,8 +934,19 @@ Public Class ctrWizard_OCRColonne
 
     Private Sub WorkerImportazione_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerImportazione.RunWorkerCompleted
         On Error Resume Next
+        If Me.riavviaOCR Then
+            Me.riavviaOCR = False
+            Me.WorkerImportazione.RunWorkerAsync()
+            Exit Sub
+        End If
         If e.Cancelled Then
 
+        ElseIf Not CBool(e.Result) Then
+            Me.ProgressImporta.IsRunning = False
+            Me.tblImporta.Visible = False
+            Me.btnAggiorna.Enabled = True
+            MessageBox.Show("Non è stato possibile analizzare l'immagine selezionata.", "Importazione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            RaiseEvent CaricamentoCompletato(Me, EventArgs.Empty)
         Else
             ' The mapping guessed from the OCR header is applied first; a template picked in the
             ' combo then replaces it.

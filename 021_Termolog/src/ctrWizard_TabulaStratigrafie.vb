@@ -328,9 +328,9 @@ Public Class ctrWizard_TabulaStratigrafie
             If configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_CM) Then colSPessoreMM = configColonne(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_CM)
             If configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_M) Then colSPessoreMM = configColonne(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_M)
             For n As Integer = offset To GridControl1.RowCount
-                ' The conductivity error needs both LAMBDA and R mapped and both reading zero. Val
+                ' The conductivity error needs every mapped one of LAMBDA and R reading zero. Val
                 ' returns 0 for text without a leading number.
-                If colLambda <> 0 AndAlso Val(ctrWizard_OCRColonne.sitemaStringaNumerica(GridControl1(n, colLambda).Text)) = 0 AndAlso colR <> 0 AndAlso Val(ctrWizard_OCRColonne.sitemaStringaNumerica(GridControl1(n, colR).Text)) = 0 Then
+                If (colLambda = 0 OrElse Val(ctrWizard_OCRColonne.sitemaStringaNumerica(GridControl1(n, colLambda).Text)) = 0) AndAlso (colR = 0 OrElse Val(ctrWizard_OCRColonne.sitemaStringaNumerica(GridControl1(n, colR).Text)) = 0) Then
                     For m As Integer = 1 To GridControl1.ColCount
                         GridControl1(n, m).TextColor = Color.Red
                     Next
