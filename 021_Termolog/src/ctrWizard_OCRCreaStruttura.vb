@@ -136,7 +136,7 @@ Public Class ctrWizard_OCRCreaStruttura
             ' Only ASCII letters, digits and spaces survive. Accented letters and symbols are
             ' removed.
             strutt.Nome = bonificaNome(Me.txtNome.Text)
-            strutt.Codice = cmbTipo.Text.Substring(0, 3).ToUpper() & ID.ToString("000")
+            strutt.Codice = If(cmbTipo.SelectedIndex < 0, cmbTipo.Items(0).ToString, cmbTipo.Text).Substring(0, 3).ToUpper() & ID.ToString("000")
             strutt.SetTipo(Me.TipoSelezionato)
 
             strutt.DisperdeVerso = Me.cmbDisperdeVerso.Text
@@ -263,6 +263,7 @@ Public Class ctrWizard_OCRCreaStruttura
 
                     ' Thickness is in mm, so it is turned into metres before dividing by R. For
                     ' example, 200 mm and R = 0.5 m²K/W give λ = 0.2 / 0.5 = 0.4 W/mK.
+                    If resistenza = 0 Then Continue For
                     mat.Lambda = spessore / 1000 / resistenza
                 End If
 
