@@ -496,15 +496,15 @@ Public Class ctrWizard_OCRColonne
 
     Private Sub coloraRigheConErrori()
         On Error Resume Next
-        ' Each of the cells (1,1) and (2,1) that isn't numeric pushes the first checked row down
+        ' Each of the cells (2,1) and (3,1) that isn't numeric pushes the first checked row down
         ' by one. For example, both textual gives row 4.
         Dim startRow As Integer = 2
         'Sono colonne obbligatorie indice del progressivo nella prima colonna e nome
-        If Not IsNumeric(Me.GridControl1(1, 1).Text) Then
+        If Not IsNumeric(Me.GridControl1(2, 1).Text) Then
             startRow += 1
         End If
 
-        If Not IsNumeric(Me.GridControl1(2, 1).Text) OrElse String.IsNullOrEmpty(Me.GridControl1(2, 1).Text) Then
+        If Not IsNumeric(Me.GridControl1(3, 1).Text) OrElse String.IsNullOrEmpty(Me.GridControl1(3, 1).Text) Then
             startRow += 1
         End If
 

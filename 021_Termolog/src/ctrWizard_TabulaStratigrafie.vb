@@ -311,8 +311,8 @@ Public Class ctrWizard_TabulaStratigrafie
         On Error Resume Next
         Dim offset As Integer = 2
         If Not pNascondiHeaders Then
-            If Not IsNumeric(GridControl1(1, 1).Text) Then offset += 1
-            If Not IsNumeric(GridControl1(2, 1).Text) OrElse String.IsNullOrEmpty(GridControl1(2, 1).Text) Then offset += 1
+            If Not IsNumeric(GridControl1(2, 1).Text) Then offset += 1
+            If Not IsNumeric(GridControl1(3, 1).Text) OrElse String.IsNullOrEmpty(GridControl1(3, 1).Text) Then offset += 1
         End If
 
         Dim defaultColor As Color = GridControl1(1, 1).TextColor
@@ -518,7 +518,7 @@ Public Class ctrWizard_TabulaStratigrafie
 
     ''' <summary>
     ''' Sums the whole thickness column (non-numeric cells add 0) and compares it with 2 × the
-    ''' multiplier: 2 for m, 0.2 for cm, 0.02 for mm. A metre column summing 0.35 gives SUD.
+    ''' multiplier: 2 for m, 200 for cm, 2000 for mm. A metre column summing 0.35 gives SUD.
     ''' </summary>
     Private Function inferisciVerso(ByVal DT As DataTable, ByVal colonnaSpessore As Integer) As String
         Dim somma As Double = 0
@@ -527,9 +527,9 @@ Public Class ctrWizard_TabulaStratigrafie
             somma += Val(ctrWizard_OCRColonne.sitemaStringaNumerica(DT.Rows(n).ItemArray(colonnaSpessore).ToString))
         Next
         If configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_MM) Then
-            moltiplicatore = 0.01
+            moltiplicatore = 1000.0
         ElseIf configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_CM) Then
-            moltiplicatore = 0.1
+            moltiplicatore = 100.0
         ElseIf configColonne.ContainsKey(ctrWizard_OCRColonne.E_COLONNA_OCR.SPESSORE_M) Then
             moltiplicatore = 1.0
         End If
@@ -726,7 +726,7 @@ Public Class ctrWizard_TabulaStratigrafie
                         ' Conductivity is derived from thermal resistance as (thickness in m) / R,
                         ' e.g. 300 mm and R = 0.75 give 0.3 / 0.75 = 0.4. Rows with no R column
                         ' are skipped when conductivity is missing.
-                        m.Lambda = (SPESSOREMM / 1000) / resistenza
+                        If resistenza <> 0 Then m.Lambda = (SPESSOREMM / 1000) / resistenza Else m.Lambda = 0
                     End If
                 End If
                 ' When RO or MU has no mapped column, the dictionary lookup raises, and On Error
