@@ -73,7 +73,9 @@ Partial Public Class ctrZONA_2013
             ' The current zone is the source and is already saved, so it is not rewritten.
             If .Key = idZona Then Continue Do
             Dim z As New clZonaRiscaldata_11300(prog, folderTemp)
+            Err.Clear()
             z.readFromDB(con, .Key, False, False)
+            If Err.Number <> 0 Then Continue Do
             AggiornaIstanzaZonaR_ACS(z)
             z.writeOnDB(con, ClGlobal.File_DB)
           End With
@@ -84,6 +86,7 @@ Partial Public Class ctrZONA_2013
       ' Raised only after all writes, so the tree is refreshed once with the copied data.
       RaiseEvent AggiornaAlbero()
     End If
+    frmCopSuZon.Dispose()
   End Sub
   Private Sub btnCopia_ZonaVentilazione_Click(sender As Object, e As EventArgs) Handles btnCopia_ZonaVentilazione.Click
     On Error Resume Next
@@ -98,7 +101,9 @@ Partial Public Class ctrZONA_2013
           With .Current
             If .Key = idZona Then Continue Do
             Dim z As New clZonaRiscaldata_11300(prog, folderTemp)
+            Err.Clear()
             z.readFromDB(con, .Key, False, False)
+            If Err.Number <> 0 Then Continue Do
             ' Only the ventilation settings are changed; the rest of each zone is written back as
             ' it was read.
             AggiornaIstanzaZonaR_Ventilazione_2013(z)
@@ -110,6 +115,7 @@ Partial Public Class ctrZONA_2013
       con.Close()
       RaiseEvent AggiornaAlbero()
     End If
+    frmCopSuZon.Dispose()
   End Sub
 
 
