@@ -520,10 +520,10 @@ Partial Public Class ctrZONA_2013
         On Error Resume Next
         Dim N_Rosso As Integer
 
-        pModificato = True
-
-        ' pModificato is already set, so answering No still leaves the data marked as modified.
+        ' pModificato is set to True only after the user answers Yes.
         If MsgBox(My.Resources.Si_desidera_eliminare_la_tipol, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "TERMOLOG") = MsgBoxResult.No Then Exit Sub
+
+        pModificato = True
 
         GridUmDeum.BeginUpdate()
         N_Rosso = GridUmDeum.CurrentCell.RowIndex

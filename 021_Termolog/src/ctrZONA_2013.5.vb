@@ -67,10 +67,10 @@ Partial Public Class ctrZONA_2013
 
         On Error Resume Next
 
-        pModificato = True
-
-        ' pModificato is already set to True even if the user answers No.
+        ' pModificato is set to True only after the user answers Yes.
         If MsgBox(My.Resources.Si_desidera_eliminare_la_tipol0, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "TERMOLOG") = MsgBoxResult.No Then Exit Sub
+
+        pModificato = True
 
 
         Grid_TipoAttivita_ACS.BeginUpdate()
