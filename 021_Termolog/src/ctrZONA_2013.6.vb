@@ -468,11 +468,11 @@ Partial Public Class ctrZONA_2013
             ' The title is reset to the base string on every call before the suffix is appended,
             ' so repeated calls never stack the "(…)" suffix.
             ExpandablePanel_LOCALE_Illuminazione.TitleText = stringaZonaIll
-            If (LaZonaR.boolIlluminazionePresente_DiZona) Then
+            If LaZonaR IsNot Nothing AndAlso LaZonaR.boolIlluminazionePresente_DiZona Then
                 ExpandablePanel_LOCALE_Illuminazione.TitleText += String.Format(" ({0})", chkPresenteILLUMINAZIONE_Zona.Text)
             End If
             ExpandablePanel_LOCALE_Ventilazione.TitleText = stringaZonaVent
-            If (LaZonaR.boolVentilazione_DiZona) Then
+            If LaZonaR IsNot Nothing AndAlso LaZonaR.boolVentilazione_DiZona Then
                 ExpandablePanel_LOCALE_Ventilazione.TitleText += String.Format(" ({0})", chkPresenteVENTILAZIONE_Zona.Text)
             End If
             ' Heights are recomputed after the visibility changes, because the section sizes
