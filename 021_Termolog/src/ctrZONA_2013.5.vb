@@ -536,7 +536,7 @@ Partial Public Class ctrZONA_2013
             End If
             AggiornaIstanzaZonaR(ZonaDaRegistrare, stoDuplicando)
 
-            ZonaDaRegistrare.Descrizione = nomeZonaDaRegistrare
+            ZonaDaRegistrare.Descrizione = Trim(nomeZonaDaRegistrare)
             ZonaDaRegistrare.writeOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(foldertemp))
             idZona = ZonaDaRegistrare.Id
 

@@ -89,9 +89,9 @@ Partial Public Class ctrZONA_2013
 #Region "Zona"
 
     Private Function Registra_Zona_Esistente(ByVal idZona As Integer) As Boolean
-        ' With On Error Resume Next, a failing statement is skipped and the remaining steps still
-        ' run. The function can therefore return True after a partially failed save.
-        On Error Resume Next
+        ' A failing statement jumps to the error handler, which restores the cursor and returns
+        ' False without clearing the modified flag.
+        On Error GoTo ErroreRegistrazione
 
         Me.Cursor = Cursors.WaitCursor
         If ControlliCampi_Zona() Then
@@ -117,9 +117,9 @@ Partial Public Class ctrZONA_2013
             End If
 
             AggiornaIstanzaZonaR(LaZonaR, False)
-            ' The description is set after the general update and just before writing, cleaned but
-            ' not trimmed.
-            LaZonaR.Descrizione = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtDescrizione_Zona.Text, False)
+            ' The description is set after the general update and just before writing, trimmed and
+            ' cleaned the same way as in the uniqueness check.
+            LaZonaR.Descrizione = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Trim(txtDescrizione_Zona.Text), False)
             LaZonaR.writeOnDB(Nothing, TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(foldertemp))
 
             If Not (ctrSchedule1 Is Nothing) Then
@@ -147,6 +147,10 @@ Partial Public Class ctrZONA_2013
             Return (False)
         End If
 
+        Exit Function
+ErroreRegistrazione:
+        Me.Cursor = Cursors.Default
+        Return (False)
     End Function
 
     Private Sub ApplicaATutteLeZone()
