@@ -65,7 +65,7 @@ Partial Public Class ctrZONA_Emissione_2013
 
 
         'impostazione titolo colonna
-        If PanelPannelli.Visible Then
+        If PanelPannelli_Visible Then
             GridTerminali.Item(0, 6).Text = My.Resources.Sup_m
         Else
             GridTerminali.Item(0, 6).Text = My.Resources.N_elem
@@ -225,10 +225,10 @@ Partial Public Class ctrZONA_Emissione_2013
 
         Dim pota4 As Double = 0
         If cmbHLocale_11300.SelectedIndex = 0 Then 'Dim piccola come da colonna 1 prospetto 4
-            ' Reads the panel's current Visible state. ControlloPossibilita_AusiliariElettrici
-            ' assigns that state only after calling this method, and Visible also reads False
-            ' while any parent control is hidden.
-            If ExpandablePanel_AusiliariElettrici.Visible Then
+            ' Recomputes the permission from the combo text instead of the panel's Visible state,
+            ' which ControlloPossibilita_AusiliariElettrici assigns only after calling this method
+            ' and which also reads False while any parent control is hidden.
+            If cl_Ramificazione_H.SistemaDiEmissione_Hminore4_Permette_AusiliariElettriciEmissione_2013(pTipologiaSI, cl_Ramificazione_H.SistemaDiEmissione_Hminore4_DaStringAEnum(cmbDescrizione_Minore4.Text)) Then
                 ' Example: the second flow band is index 1, giving 50. No selection (index -1)
                 ' matches no case and leaves 0.
                 Select Case cmbPortataAria_11300.SelectedIndex

@@ -454,7 +454,7 @@ Partial Public Class ctrZONA_Emissione_2013
             terminale.Fi_primo_des = terminale.B * (terminale.Differenza_T_media_fluido_ambiente ^ terminale.Esponente_curva)
             ' The panel values are assigned after B and Fi_primo_des have been computed, and
             ' neither is recomputed here.
-            If PanelPannelli.Visible Then
+            If PanelPannelli_Visible Then
                 terminale.CoeffMolt = Me.pZonaConLocali.SupUtile
                 terminale.Esponente_curva = 1
                 terminale.Potenza_termica_nominale = 80 'W/m²
