@@ -238,8 +238,12 @@ Partial Public Class ctrZONA_Emissione_2013
 
             Exit Sub
         End If
-        ' With no terminals the zone fields keep their current values instead of being reset to 0.
-        If pCollTerminaliEmissione.Count = 0 Then Exit Sub
+        ' With no terminals the zone power is reset to 0. The temperatures keep their values, as
+        ' the checks want at least 18 °C in these locked fields.
+        If pCollTerminaliEmissione.Count = 0 Then
+            txtFi_des_Zona.TextBox.Value = 0
+            Exit Sub
+        End If
         Dim FiDes_ As Double
         Dim TMinFiDes_ As Double
         ' The maxima start from 0, so a result is never below 0 °C.
