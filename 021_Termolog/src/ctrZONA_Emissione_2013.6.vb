@@ -115,6 +115,7 @@ Partial Public Class ctrZONA_Emissione_2013
         Dim GUID As String = GridTerminali(indice, E_COL_TERMINALI.GUID).Text
 
         Dim Terminale As cl_Ramificazione_TerminaleEmissione = pCollTerminaliEmissione.FindBy_GUID(GUID)
+        If Terminale Is Nothing Then Return
 
         Dim Ris_TerminaleEmissione As cl_Ramificazione_TerminaleEmissione
         Dim Ris_TerminaleEmissione_copia As New cl_Ramificazione_TerminaleEmissione
@@ -352,6 +353,8 @@ Partial Public Class ctrZONA_Emissione_2013
                 ' adding items to the current one.
                 pCollTerminaliEmissione = frm.Ramificazione_H_Target.coll_TerminaliEmissione
                 MostraTabella_TerminaliEmissione()
+                CalcolaSommaTerminali_Fi_e_Des()
+                FlipModificato(True)
             End If
         End Using
     End Sub
