@@ -377,7 +377,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
         On Error Resume Next
 
 
-        Registra(pZonaConLocali, pRamificazioneC, ESEZIONE.Tutto)
+        If Not Registra(pZonaConLocali, pRamificazioneC, ESEZIONE.Tutto) Then Exit Sub
 
         Dim frmTemp As New frmTerminaliEmissione_2013(ClGlobal.E_SERVIZIO.C, pZonaConLocali, pRamificazioneC, Terminale)
 
@@ -394,6 +394,7 @@ Partial Public Class ctrZONA_Emissione_RAFF
         End If
 
 
+        frmTemp.Dispose()
         frmTemp = Nothing
 
         FlipModificato(True)
