@@ -320,6 +320,10 @@ Partial Public Class ctrZONA_Emissione_RAFF
                 pCollTerminaliEmissione = form.Ramificazione_C_Target.coll_TerminaliEmissione
 
                 MostraTabella_TerminaliEmissione()
+
+                CalcolaSommaTerminali_Fi_e_Des()
+
+                FlipModificato(True)
             End If
         End Using
 
