@@ -235,6 +235,7 @@ Public Class ctrZONA_Regolazione
     Private Sub cmbInerzia_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbInerzia.SelectedIndexChanged
         ' The panel choice applies only to high inertia (index 1).
         cmbPannelliIntegrati_Annegati_11300.Enabled = cmbInerzia.SelectedIndex = 1
+        Call Calcola_EtaRg_11300()
     End Sub
 
     Private Sub Panel8_Paint(sender As Object, e As PaintEventArgs) Handles Panel8.Paint
