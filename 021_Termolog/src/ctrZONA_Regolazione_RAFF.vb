@@ -37,6 +37,7 @@ Public Class ctrZONA_Regolazione_RAFF
         cmbSistemaControllo_REG.Items.Add(My.Resources.Regolazione_centralizzata)
         cmbSistemaControllo_REG.Items.Add(My.Resources.Controllori_zona)
         cmbSistemaControllo_REG.Items.Add(My.Resources.Controllo_singolo_ambiente)
+        cmbSistemaControllo_REG.Items.Add("Altro")
 
     End Sub
 
