@@ -188,7 +188,7 @@ Partial Public Class ctrZone
         GrigliaCorrente(0, 11).Text = My.Resources.Novembre.Substring(0, 3)
         GrigliaCorrente(0, 12).Text = My.Resources.Dicembre.Substring(0, 3)
         GrigliaCorrente.ColWidths(0) = 40
-        For Mese As Integer = 0 To 12
+        For Mese As Integer = 0 To 11
             GrigliaCorrente.ColWidths(Mese + 1) = 40
             GrigliaCorrente(1, Mese + 1).CellValue = 0
             GrigliaCorrente.ColStyles(Mese + 1).VerticalAlignment = Syncfusion.Windows.Forms.Grid.GridVerticalAlignment.Middle
