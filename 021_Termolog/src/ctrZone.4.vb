@@ -360,7 +360,7 @@ Partial Public Class ctrZone
                 If Not EdificioResidenziale Then
                     If Not prog.EdificioNonDotatoDiImpianto_ILL_2013 Then StringaInfo &= IIf(ZONE.illuminazioneZona, "{0}L*", "{0}L")
                     'EDIFICIO NON RESIDENZIALE 
-                    If EdificioResidenziale AndAlso Not prog.EdificioNonDotatoDiImpianto_TRA_2013 Then StringaInfo &= "{0}T"
+                    If Not prog.EdificioNonDotatoDiImpianto_TRA_2013 Then StringaInfo &= "{0}T"
                 End If
                 StringaInfo &= "]"
                 ' For example, with hot water, cooling and zone-controlled ventilation, the string
