@@ -355,8 +355,8 @@ Partial Public Class ctrZone
         On Error Resume Next
         Panel6.Visible = chkTint_Raff.Checked
         chkDoppioProfilo_Raff.Enabled = chkTint_Raff.Checked
-        cmbDoppioProfilo_Raff.Enabled = (chkDoppioProfilo.Checked And chkTint_Raff.Checked)
-        Label4.Enabled = (chkDoppioProfilo.Checked And chkTint_Raff.Checked)
+        cmbDoppioProfilo_Raff.Enabled = (chkDoppioProfilo_Raff.Checked And chkTint_Raff.Checked)
+        Label4.Enabled = (chkDoppioProfilo_Raff.Checked And chkTint_Raff.Checked)
         LinkZonaC.Enabled = chkTint_Raff.Checked
         LinkCopiaC.Enabled = chkTint_Raff.Checked
         LinkZonaC.Visible = chkTint_Raff.Checked
@@ -407,7 +407,7 @@ Partial Public Class ctrZone
     Private Sub btnCalcolaRicambiAria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcolaRicambiAria.Click
         On Error Resume Next
         Using frmDiagnosi_nAir As New frmDiagnosi_n
-            If frmDiagnosi_nAir.ShowDialog() Then
+            If frmDiagnosi_nAir.ShowDialog() = DialogResult.OK Then
                 txtVentAria.Value = frmDiagnosi_nAir.nAir
             End If
         End Using
