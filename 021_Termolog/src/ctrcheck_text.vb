@@ -43,6 +43,7 @@ Public Class ctrcheck_text
             txtbox.Text = f.FraseSelezionata
 
         End If
+        f.Dispose()
         f = Nothing
     End Sub
 
