@@ -32,6 +32,7 @@ Public Class ctrcombo_text
         End If
         ' The text is replaced only when the archive closes with OK.
         If fAT.ShowDialog() = DialogResult.OK Then txtbox.Text = fAT.FraseSelezionata
+        fAT.Dispose()
         fAT = Nothing
     End Sub
 End Class
