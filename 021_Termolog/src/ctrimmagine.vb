@@ -23,7 +23,9 @@ Public Class ctrimmagine
 
         ' Image.FromFile keeps the file open until the image is disposed.
         Dim img As Image = Image.FromFile(Nmfile)
+        Dim oldImg As Image = PictureBox2.Image
         PictureBox2.Image = img
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         PictureBox2.Update()
     End Sub
 
