@@ -21,6 +21,7 @@ Public Class ctrtext
         If frmArchivio.ShowDialog = Windows.Forms.DialogResult.OK Then
             Txtbox.Text = frmArchivio.FraseSelezionata
         End If
+        frmArchivio.Dispose()
         frmArchivio = Nothing
     End Sub
 End Class
