@@ -50,6 +50,8 @@ Public Class frmAPE2015_ComeStampoAPE
         If Controlla() Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
+        ElseIf salta Then
+            Me.Opacity = 1
         End If
     End Sub
 
