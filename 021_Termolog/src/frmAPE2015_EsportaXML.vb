@@ -40,7 +40,7 @@ Public Class frmAPE2015_EsportaXML
 
         If Controlla() Then
 
-            EsportaXML(DirectCast(cmbUI.SelectedItem, Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva)
+            If Not EsportaXML(DirectCast(cmbUI.SelectedItem, Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva) Then Exit Sub
 
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
@@ -297,9 +297,17 @@ Public Class frmAPE2015_EsportaXML
 
     End Sub
 
-    Private Sub EsportaXML(GUIDEsporta As String)
+    ''' <summary>
+    ''' False when the exporter wrote no file; its last error has then been shown.
+    ''' </summary>
+    Private Function EsportaXML(GUIDEsporta As String) As Boolean
 
         On Error Resume Next
+
+        EsportaXML = True
+        ' The exporters skip what they cannot read, so their last error counts only when no file
+        ' is written.
+        Dim erroreEsporta As String = ""
 
         ' An empty project name falls back to the current file name. Dots then become underscores,
         ' so "Casa.v2" becomes "Casa_v2".
@@ -311,7 +319,7 @@ Public Class frmAPE2015_EsportaXML
 
         If Superbonus Then
             EsportaXML_Superbonus()
-            Exit Sub
+            Exit Function
         End If
 
         Dim ua_da_esportare As Edificio.UnitàImmobiliare
@@ -396,6 +404,8 @@ Public Class frmAPE2015_EsportaXML
 
                         ctrEdificio.ScomponiSubalterni()
 
+                        Err.Clear()
+
                         Select Case Reg
 
                             ' These regions use the extended V5 exporter, which receives the
@@ -436,6 +446,8 @@ Public Class frmAPE2015_EsportaXML
 
                         End Select
 
+                        erroreEsporta = Err.Description
+
                         s.Close()
                         s.Hide()
                     End Using
@@ -456,13 +468,16 @@ Public Class frmAPE2015_EsportaXML
                         End If
 
                         System.Diagnostics.Process.Start("Explorer.exe", String.Format("/select,{0}", .FileName))
+                    Else
+                        MsgBox(My.Resources.Resources.Errori_di_esportazione & vbCrLf & erroreEsporta, vbExclamation, My.Resources.Resources.Attenzione)
+                        EsportaXML = False
                     End If
 
                 End If
 
             End With
         End Using
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Always exports the whole building. The name says "Post intervento" for the improved scenario
