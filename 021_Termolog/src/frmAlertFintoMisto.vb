@@ -45,7 +45,7 @@ Public Class frmAlertFintoMisto
                     If si.Aeraulico_bool_ImpiantoMistoAriaAcqua = False Then Continue For
                 End If
 
-                ' The total restarts for each central system.
+                ' The total restarts for each zone.
                 Dim PotenzaTot As Double = 0
 
                 ' Zones are numbered from 1 to gb_numZone.
@@ -67,11 +67,15 @@ Public Class frmAlertFintoMisto
 
                     Proprieta_ZR = Nothing
 
+                    PotenzaTot = 0
+                    Dim ZonaServita As Boolean = False
+
                     If als.Serve_H Then
                         For Each ram In lastZR.Get_Ramificazioni_H_Attive_Di_Un_SI_H(als.GUID_SI_H, "STATODIFATTO")
 
 
                             PotenzaTot += ram.Fi_des
+                            ZonaServita = True
                         Next
                     End If
 
@@ -80,16 +84,19 @@ Public Class frmAlertFintoMisto
 
 
                             PotenzaTot += ram.Fi_des
+                            ZonaServita = True
                         Next
+                    End If
+
+                    ' The limit applies to each served zone on its own, e.g. one zone with 170 W
+                    ' raises the alert. The first hit ends the scan.
+                    If ZonaServita AndAlso PotenzaTot < 200 Then
+                        IsMisto = True
+                        Exit For
                     End If
                 Next
 
-                ' The limit applies to the sum over all checked zones, e.g. 80 W + 90 W = 170 W
-                ' raises the alert. The first hit ends the scan.
-                If PotenzaTot < 200 Then
-                    IsMisto = True
-                    Exit For
-                End If
+                If IsMisto Then Exit For
             End If
         Next
 
