@@ -177,7 +177,7 @@ Public Class frmAssociazioniPonti
                 MaxWidth = Math.Max(MaxWidth, HelperTextBox.GetStringWidth(DirectCast(Me.cmbUI.Items(i), Archivi.Edificio.UnitàImmobiliare).Nome, Me.RibbonBarMain.Font, g) + 30)
             Next
             Me.cmbUI.DropDownWidth = MaxWidth
-            g = Nothing
+            g.Dispose()
         End If
 
         Me.cmbPonti.DisplayMember = "Text"
@@ -387,7 +387,7 @@ Public Class frmAssociazioniPonti
         ' The jump list only shows when there are at least two bridges.
         Me.cmbPonti.Visible = (Me.cmbPonti.Items.Count > 1)
         Me.cmbPonti.DropDownWidth = MaxWidth
-        g = Nothing
+        g.Dispose()
 
         Call VisualizzaGrafico(AssPonti)
 
@@ -543,7 +543,7 @@ Public Class frmAssociazioniPonti
     End Sub
 
     Private Sub btnTop_Click(sender As Object, e As EventArgs) Handles btnTop.Click
-        Me.cmbUI.SelectedIndex = -1
+        Me.cmbUI.SelectedIndex = 0
     End Sub
 
     Private Sub cmbPonti_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbPonti.SelectedIndexChanged
