@@ -187,9 +187,12 @@ Public Class frmCTI
         ' Through cmbSpessore that leads to a recalculation.
         If cmbStruttura.Items.Count > 0 Then cmbStruttura.SelectedIndex = 0
 
-        ' Also runs when there is no structure or thickness list. For types 1 and 6 this routine
-        ' has no table and writes 0 to the label.
-        CalcolaTrasmittanza_UNITS()
+        ' Type 1 keeps the value set by the structure handler; type 6 uses the Panel2 tables.
+        If cmbTipo.SelectedIndex = 6 Then
+            CalcolaPerStruttureCoibentate()
+        ElseIf cmbTipo.SelectedIndex <> 1 Then
+            CalcolaTrasmittanza_UNITS()
+        End If
     End Sub
 
     ''' <summary>
@@ -1018,10 +1021,12 @@ Public Class frmCTI
     End Sub
     Private Sub AggiornaTrasmittanza()
         On Error Resume Next
-        ' Routes on panel visibility, so CambioTipoCalcolo must run first. Both mode 0 and mode 1
-        ' end in Calcola, which reads the PanelR15 controls.
+        ' Routes on panel visibility, so CambioTipoCalcolo must run first. Mode 1 reads the
+        ' stratigraphy selection; mode 0 ends in Calcola, which reads the PanelR15 controls.
         If PanelUNITS.Visible Then
             CalcolaTrasmittanza_UNITS()
+        ElseIf PanelR15_2.Visible Then
+            ListBox1_SelectedIndexChanged(ListBox1, System.EventArgs.Empty)
         Else
             Call Calcola()
         End If
