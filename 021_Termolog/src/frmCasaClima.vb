@@ -70,7 +70,7 @@ Public Class frmCasaClima
 
     ''' <summary>
     ''' Before loading the new selection, the spinner value goes back into the previously selected
-    ''' unit; the building entry is skipped here and is only written by Esporta.
+    ''' unit or building.
     ''' </summary>
     Private Sub cmbUI_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbUI.SelectedIndexChanged
         On Error Resume Next
@@ -79,6 +79,8 @@ Public Class frmCasaClima
         If oldGUID <> "" Then
             If oldGUID <> Archivi.ClGlobal.edificio.GUID Then
                 Archivi.ClGlobal.edificio.UnitàImmobiliari.Find(oldGUID).NumeroPersone = NumericUpDown1.Value
+            Else
+                Archivi.ClGlobal.edificio.NumeroPersone = NumericUpDown1.Value
             End If
         End If
 
