@@ -27,13 +27,13 @@ Partial Public Class frmCasaClimaPro
         On Error Resume Next
         Me.Cursor = Cursors.WaitCursor
         Dim oEsportatore As New CASACLIMA_PRO.clCASACLIMA_PRO
-        If oEsportatore.Stampa(ProgressBar1, lblStato) Then
-
+        Dim bEsito As Boolean = oEsportatore.Stampa(ProgressBar1, lblStato)
+        If bEsito Then
+            EsportazioneCompletata()
         Else
             'Se non è andato a buon fine annullo l'esportazione
             Cancel_Button.PerformClick()
         End If
-        EsportazioneCompletata()
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub EsportazioneCompletata()
