@@ -36,7 +36,9 @@ Public Class frmCogenerazione
         On Error Resume Next
         ' The dialog closes only when Registra returns True; otherwise it stays open for
         ' correction.
-        If CtrCogeneratore1.Registra Then
+        Dim registrato As Boolean = False
+        registrato = CtrCogeneratore1.Registra
+        If registrato Then
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         End If
