@@ -927,7 +927,8 @@ finecomp:
 
     Private Sub cmbFiltra3_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmbFiltra3.SelectionChangeCommitted
         pTipologieFatte = False
-        ComputoTipologia("-", Me.cmbFiltra2.SelectedItem, sender.selectedItem)
+        ' Item 0 stands for all rooms of the zone, so "-" is passed as the room.
+        ComputoTipologia("-", Me.cmbFiltra2.SelectedItem, If(sender.SelectedIndex = 0, "-", sender.selectedItem))
     End Sub
 
     Private Sub cmbFiltra1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbFiltra1.SelectedIndexChanged
