@@ -371,8 +371,9 @@ Partial Public Class frmConfronta_Scenario
     End Sub
 
     Private Sub btnOpzioni_Click(sender As Object, e As EventArgs) Handles btnOpzioni.Click
-        Dim fp As New frmConfronta_Opzioni
-        fp.ShowDialog()
+        Using fp As New frmConfronta_Opzioni
+            fp.ShowDialog()
+        End Using
     End Sub
 
     Private Sub cmbREN_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbREN.SelectedIndexChanged
