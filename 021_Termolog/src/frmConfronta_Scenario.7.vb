@@ -466,8 +466,6 @@ Partial Public Class frmConfronta_Scenario
                     Elemento.ImageIndex = 20
             End Select
 
-            Elemento.ImageIndex = -1
-
             Elemento.ToolTipText = Sostituzione.TestoSostituzione
             ' The total uses "N2" with the current culture, so 1234.5 shows as "€ 1.234,50" under
             ' Italian settings.
