@@ -198,13 +198,16 @@ Partial Public Class frmConfronta_Scenario
             printer.WaitForExit()
             ' The wait cursor is cleared after the first run and is not set again on repeat runs.
             Me.UseWaitCursor = False
+            Dim codice As Integer = -1
+            codice = printer.ExitCode
 
-            If printer.ExitCode = 0 Then
+            If codice = 0 Then
                 ComputiCloud.HelperComputi.calcolaTotale(Scenario.GUID, ClGlobal.folderTemp, controller)
                 totale = controller
                 secondo_tentativo = False
+                printer.Dispose()
                 Return True
-            ElseIf printer.ExitCode = -4 Then 'connessione al servizio cloud computi fallita 
+            ElseIf codice = -4 Then 'connessione al servizio cloud computi fallita 
                 'richiede un nuovo processo
                 secondo_tentativo = True
 
@@ -215,6 +218,7 @@ Partial Public Class frmConfronta_Scenario
 
         Loop
 
+        printer.Dispose()
         Return False
     End Function
 
@@ -270,6 +274,7 @@ Partial Public Class frmConfronta_Scenario
         ' edge.
         Dim p As New Pen(CType(sender.backcolor, Color))
         e.Graphics.DrawRectangle(p, 0, 0, sender.Width - 1, sender.Height - 1)
+        p.Dispose()
     End Sub
 
     Private Sub SplitContainerMain_Paint(sender As Object, e As PaintEventArgs) Handles SplitContainerMain.Paint
