@@ -95,12 +95,12 @@ Partial Public Class frmDiagnosi
         Dim arr() As String = str.Split(";")
         If IsNothing(arr) = False Then
             For i As Integer = 0 To arr.Count - 1
-                If arr(i) = "" Then Continue For
+                If arr(i) = "" OrElse arr(i).Contains("|") = False Then Continue For
                 Dim a As String = arr(i).Split("|")(0)
                 Dim b As String = arr(i).Split("|")(1)
                 ' The file holds "name|replacement;" segments. Because of On Error Resume Next, a
                 ' duplicate name fails on Add and is skipped, so the first pair wins. A segment
-                ' with no "|" raises an error that is also swallowed.
+                ' with no "|" is skipped.
                 dizcombustibili.Add(a, b)
             Next
         End If
