@@ -255,8 +255,8 @@ Partial Public Class frmDiagnosi
             Dim DIAGNOSIFILENAME = IO.Path.Combine(pFolderTemp, "diagnosi." & DirectCast(cmbEI.Items.Item(0), Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva & ".xml")
 
             ' This is true when the certification GUID differs from the first combo entry. Only
-            ' then is Inizializza called on this branch, seeded from that entry's saved file when
-            ' one exists.
+            ' then is Inizializza seeded from that entry's saved file when one exists; otherwise
+            ' it is initialised from the project alone.
             Dim DIAGNOSINOTROVATA = pGUID_CERTIFICAZIONE <> DirectCast(cmbEI.Items.Item(0), Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva
             If DIAGNOSINOTROVATA Then
                 If IO.File.Exists(DIAGNOSIFILENAME) Then
@@ -265,6 +265,8 @@ Partial Public Class frmDiagnosi
                 Else
                     pDiagnosi.Inizializza(ProgettoCorrente)
                 End If
+            Else
+                pDiagnosi.Inizializza(ProgettoCorrente)
             End If
         Else
             pDiagnosi.Inizializza(ProgettoCorrente)
@@ -361,6 +363,10 @@ Partial Public Class frmDiagnosi
         ' under the same certification GUID.
         Dim DIAGNOSIFILENAME = IO.Path.Combine(pFolderTemp, "diagnosi." & pGUID_CERTIFICAZIONE & ".xml")
         pDiagnosi.Salva(DIAGNOSIFILENAME)
+        If Err.Number <> 0 Then
+            MsgBox("Errore nel salvataggio della diagnosi: " & Err.Description, MsgBoxStyle.Exclamation)
+            Err.Clear()
+        End If
 
     End Sub
     ''' <summary>
