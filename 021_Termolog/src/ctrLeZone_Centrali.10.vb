@@ -201,6 +201,7 @@ Partial Public Class ctrLeZone_Centrali
             ctrBolletta.Importa(d.bollette)
             Carica_Griglia(True)
         End If
+        d.Dispose()
     End Sub
     Private Sub AdvTree1_Resize(sender As Object, e As System.EventArgs) Handles AdvTree1.Resize
         On Error Resume Next

@@ -166,14 +166,15 @@ Partial Public Class frmDiagnosi
     Private Sub btnBollette_Importa_Click(sender As Object, e As EventArgs) Handles btnBollette_Importa.Click
         On Error Resume Next
 
-        Dim frm As New frmImportaBolletta
-        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If Not getOggettoBollette() Is Nothing Then
-                getOggettoBollette.Importa(frm.bollette)
-                Bollette_AggiornaTab()
-            End If
+        Using frm As New frmImportaBolletta
+            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If Not getOggettoBollette() Is Nothing Then
+                    getOggettoBollette.Importa(frm.bollette)
+                    Bollette_AggiornaTab()
+                End If
 
-        End If
+            End If
+        End Using
 
     End Sub
 

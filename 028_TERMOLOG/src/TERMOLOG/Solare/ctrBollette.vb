@@ -2450,6 +2450,7 @@ Public Class ctrBollette
             gridBollette.CurrentCell.MoveTo(1, E_COLONNE.Dal, CType(64, GridSetCurrentCellOptions))
 
         End If
+        form.Dispose()
 
     End Sub
     Private Sub btnNuovo_Click(sender As System.Object, e As System.EventArgs) Handles btnNuovo.Click
