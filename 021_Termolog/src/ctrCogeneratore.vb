@@ -589,7 +589,7 @@ Public Class ctrCogeneratore
     Call Abiliazione.ShowDialog()
     ' Reloaded so fuels added or changed in the dialog appear in the list.
     clCombustibile.CaricaCombustibiliNellaCombo(cmbTipoCombustibile, clCollezioneCombustibili.E_QUALI_COMBUSTIBILI.COGENERAZIONE)
-    Abiliazione = Nothing
+    Abiliazione.Dispose()
   End Sub
   Private Sub Panel5_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Panel5.Paint
     e.Graphics.DrawRectangle(Pens.Silver, 0, 0, Panel5.Width - 1, Panel5.Height - 1)

@@ -79,6 +79,7 @@ Public Class frmDiagnosi_Combustibili
                 PreparaArchivio()
                 Mostra(id_combusticile)
             End If
+            pcombustibili.Dispose()
         End If
     End Sub
     Private Sub btnDuplica_Click(sender As System.Object, e As System.EventArgs) Handles btnDuplica.Click
@@ -133,6 +134,7 @@ Public Class frmDiagnosi_Combustibili
             PreparaArchivio()
             Mostra(pcomb_new_form.IDCombustibile)
         End If
+        pcomb_new_form.Dispose()
     End Sub
 
     Private Sub gridBollette_CellDoubleClick(sender As Object, e As Syncfusion.Windows.Forms.Grid.GridCellClickEventArgs) Handles gridCombustibili.CellDoubleClick

@@ -184,6 +184,7 @@ Partial Public Class frmView
                     MostraElementiArchivio(-1)
                     TrovaStruttura(frm.IDCombustibile)
                 End If
+                frm.Dispose()
             Case Me.TabMATERIALI.Name, Me.TabADDUTTANZE.Name
                 Using FrmMa As New frm_Materiale(progettoCorrente, nomeDB, 0, folderTemp)
                     ' The same form serves materials and adduttanze. The flag is set before
@@ -382,6 +383,7 @@ Partial Public Class frmView
                     If frm.ShowDialog = DialogResult.OK Then
                         MostraElementiArchivio(IDelemento)
                     End If
+                    frm.Dispose()
                 Case Me.TabMATERIALI.Name, Me.TabADDUTTANZE.Name
                     Using FrmMa As New frm_Materiale(progettoCorrente, nomeDB, IDelemento, folderTemp)
                         FrmMa.Adduttanza = (TabControlCOSA.SelectedTab Is TabADDUTTANZE)
