@@ -235,7 +235,7 @@ Public Class frmDiagnosi_CopiaDa
         ZonaRicevente.QInterno = ZonaSorgente.QInterno
         ' AreaCucinaSala is capped at the receiving zone's SUtile. For example, 120 with SUtile
         ' 95.5 becomes 95.5. A SUtile of 0, or a zone not found in gb_Zone, leaves it uncapped.
-        ZonaRicevente.AreaCucinaSala = ZonaSorgente.QInterno
+        ZonaRicevente.AreaCucinaSala = ZonaSorgente.AreaCucinaSala
         Dim SUtile As Single
         For i As Integer = 1 To Archivi.ClGlobal.prog.IstanzaProprieta.gb_numZone
             If Archivi.ClGlobal.prog.IstanzaProprieta.gb_Zone(i).GUIDZona = ZonaRicevente.GUID Then
