@@ -78,7 +78,7 @@ Partial Public Class frmDispersioni
 
         If True Then
             txtFind.Text = ""
-            txtFindAbaco_KeyDown(Me, New KeyEventArgs(Keys.Enter))
+            txtFind_KeyDown(Me, New KeyEventArgs(Keys.Enter))
         End If
     End Sub
 
