@@ -446,8 +446,10 @@ Partial Public Class frmDispersioni
             'CERCA P_NEW NEGLI EDIFICI
             nTemp = AdvTreeProgetto.Nodes.Find(Etichetta, True)
             ' Only a single match is used. Zero or several matches fall through to the building
-            ' lookup and then to the root.
-            If nTemp.Length = 1 Then
+            ' lookup and then to the root. A zone whose unit is not found goes to the root.
+            If ClGlobal.edificio.UnitàImmobiliari.Find(mZona.GUIDUI_ZR) Is Nothing Then
+                AdvTreeProgetto.Nodes.Add(nodoZona)
+            ElseIf nTemp.Length = 1 Then
                 nTemp(0).Nodes.Add(nodoZona)
             Else
                 Etichetta = String.Format("EE|{0}|{1}|", ClGlobal.edificio.UnitàImmobiliari.Find(mZona.GUIDUI_ZR).Edificio, ClGlobal.edificio.UnitàImmobiliari.Find(mZona.GUIDUI_ZR).Edificio)
