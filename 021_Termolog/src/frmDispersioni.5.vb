@@ -23,10 +23,12 @@ Partial Public Class frmDispersioni
         valoredesc
     End Enum
 
+    Private highlighterCerca As GridHighlightSearchText
+
 
     Private Sub Abaco_CostruisciDizionari()
         ' Errors do not abort the rebuild. A failing statement, such as a lookup of an unknown
-        ' zone id or GUID, is skipped and the loop goes on with the variables as they were.
+        ' room id or GUID, is skipped and the loop goes on with the variables as they were.
         On Error Resume Next
         ' caricaOpzioni keeps pEsci True while it restores the buttons, so a rebuild requested in
         ' that span returns at once.
@@ -158,6 +160,7 @@ Partial Public Class frmDispersioni
                 End If
 
 
+                If (Not lstIdZona.ContainsKey(idZona)) Then Continue For
                 UI = lstIdZona(idZona)
                 edificio = lstGuidUI(UI)
                 zona = lstNomeZona(idZona)
@@ -299,7 +302,9 @@ Partial Public Class frmDispersioni
     ''' </summary>
     Private Sub Cerca(ByVal prossimo As Boolean, ByVal controllo As Syncfusion.Windows.Forms.Grid.GridControl, ByVal testo As String)
         On Error Resume Next
+        If highlighterCerca IsNot Nothing Then highlighterCerca.UnwireGrid()
         Dim highlighter As New GridHighlightSearchText
+        highlighterCerca = highlighter
 
         highlighter.WireGrid(gridDispersioni)
         highlighter.HighlightText = testo
