@@ -106,21 +106,7 @@ Public Class frmEnergyGap_Bollette
         Select Case True
 
             Case sender Is btnCancellaTutto
-
-                ' This resume-next handling starts only when this branch runs. The other buttons
-                ' run without it.
-                On Error Resume Next
-
-                If CtrCentraliBollette1.Controllo IsNot Nothing Then
-                    With CtrCentraliBollette1.Controllo
-                        ' The confirmation is asked only when bills exist. With no bills, Nuovo
-                        ' runs at once.
-                        If .HoBollette AndAlso MsgBox(My.Resources.Elimino_tutte_le_bollette_regi, vbQuestion + vbYesNo, My.Resources.Attenzione) = vbNo Then Exit Sub
-                        .Nuovo()
-                    End With
-
-                    CtrCentraliBollette1.New_Load(True)
-                End If
+                CancellaTutto()
 
             Case sender Is btnElimina
                 If Not CtrCentraliBollette1.CanDelete Then
@@ -139,17 +125,18 @@ Public Class frmEnergyGap_Bollette
                 CtrCentraliBollette1.Controllo?.Esporta()
 
             Case sender Is btnImporta
-                Dim frm As New frmImportaBolletta
-                If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    If CtrCentraliBollette1 IsNot Nothing Then
-                        ' After import, the list and chart are reloaded so the new bills are
-                        ' shown.
-                        CtrCentraliBollette1.Controllo.Importa(frm.bollette)
-                        CtrCentraliBollette1.New_Load(True)
-                        CtrCentraliBollette1.Grafico()
-                    End If
+                Using frm As New frmImportaBolletta
+                    If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                        If CtrCentraliBollette1.Controllo IsNot Nothing Then
+                            ' After import, the list and chart are reloaded so the new bills are
+                            ' shown.
+                            CtrCentraliBollette1.Controllo.Importa(frm.bollette)
+                            CtrCentraliBollette1.New_Load(True)
+                            CtrCentraliBollette1.Grafico()
+                        End If
 
-                End If
+                    End If
+                End Using
 
             Case sender Is btnAggiungi
                 If Not CtrCentraliBollette1.CanModify Then
@@ -170,9 +157,14 @@ Public Class frmEnergyGap_Bollette
 
             Case sender Is btnStampa
 
+                If Not ClGlobal.edificio.CENTRALIZZATO_Riscaldamento AndAlso cmbUI.SelectedItem Is Nothing Then
+                    MsgBox(My.Resources.non_posso_effettuare_questa_operazione, MsgBoxStyle.Information, "Attenzione")
+                    Exit Sub
+                End If
+
                 ' The progress dialog runs on its own thread so it keeps showing while st.stampa
-                ' blocks this one. It is ended by t.Abort after stampa returns, so nothing else
-                ' closes it.
+                ' blocks this one. It is ended by t.Abort once stampa returns or fails, so nothing
+                ' else closes it.
                 Dim t As New Threading.Thread(AddressOf mostraProgressThread)
                 t.Start()
 
@@ -189,36 +181,39 @@ Public Class frmEnergyGap_Bollette
 
                 FormatoFileOutput = IO.Path.Combine(ClGlobal.folderTemp, "EnergyGAP_{0}_{1}.docx")
 
-                Dim i As Integer
-                ' Tries suffixes 1 to 100 and keeps the first name not already in
-                ' ClGlobal.folderTemp. For example, if EnergyGAP_<date>_1.docx exists, _2 is used.
-                ' If all 100 exist, the loop ends on _100, which the next step deletes and
-                ' rewrites.
-                For i = 1 To 100
-                    ' The date in the name uses the dd-MM-yyyy format.
-                    NomeFileOutput = String.Format(FormatoFileOutput, Now.ToString("dd-MM-yyyy"), i.ToString)
-                    If Not IO.File.Exists(NomeFileOutput) Then
-                        Exit For
+                Try
+                    Dim i As Integer
+                    ' Tries suffixes 1 to 100 and keeps the first name not already in
+                    ' ClGlobal.folderTemp. For example, if EnergyGAP_<date>_1.docx exists, _2 is used.
+                    ' If all 100 exist, the loop ends on _100, which the next step deletes and
+                    ' rewrites.
+                    For i = 1 To 100
+                        ' The date in the name uses the dd-MM-yyyy format.
+                        NomeFileOutput = String.Format(FormatoFileOutput, Now.ToString("dd-MM-yyyy"), i.ToString)
+                        If Not IO.File.Exists(NomeFileOutput) Then
+                            Exit For
+                        End If
+                    Next
+                    NomeFileOutputCOPY = IO.Path.GetFileName(NomeFileOutput)
+
+                    ' The report is copied to the system temp folder and the copy is opened. The file
+                    ' in ClGlobal.folderTemp stays there, so the next print on the same day takes the
+                    ' next suffix.
+                    NomeFileOutputCOPY = IO.Path.Combine(IO.Path.GetTempPath, NomeFileOutputCOPY)
+
+                    If IO.File.Exists(NomeFileOutput) Then IO.File.Delete(NomeFileOutput)
+
+                    Dim uiguid As String
+                    If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
+                        uiguid = ""
+                    Else
+                        uiguid = CType(cmbUI.SelectedItem, Archivi.Edificio.UnitàImmobiliare).GUID
                     End If
-                Next
-                NomeFileOutputCOPY = IO.Path.GetFileName(NomeFileOutput)
+                    st.stampa(NomeFileOutput, uiguid)
 
-                ' The report is copied to the system temp folder and the copy is opened. The file
-                ' in ClGlobal.folderTemp stays there, so the next print on the same day takes the
-                ' next suffix.
-                NomeFileOutputCOPY = IO.Path.Combine(IO.Path.GetTempPath, NomeFileOutputCOPY)
-
-                If IO.File.Exists(NomeFileOutput) Then IO.File.Delete(NomeFileOutput)
-
-                Dim uiguid As String
-                If ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-                    uiguid = ""
-                Else
-                    uiguid = CType(cmbUI.SelectedItem, Archivi.Edificio.UnitàImmobiliare).GUID
-                End If
-                st.stampa(NomeFileOutput, uiguid)
-
-                t.Abort()
+                Finally
+                    t.Abort()
+                End Try
 
                 If IO.File.Exists(NomeFileOutput) Then
                     ' Overwrite is on, so a copy left from an earlier run with the same name is
@@ -232,6 +227,26 @@ Public Class frmEnergyGap_Bollette
 
         End Select
 
+
+    End Sub
+
+    ''' <summary>
+    ''' Deletes all bills. Its own resume-next handling, which the other buttons run without.
+    ''' </summary>
+    Private Sub CancellaTutto()
+
+        On Error Resume Next
+
+        If CtrCentraliBollette1.Controllo IsNot Nothing Then
+            With CtrCentraliBollette1.Controllo
+                ' The confirmation is asked only when bills exist. With no bills, Nuovo
+                ' runs at once.
+                If .HoBollette AndAlso MsgBox(My.Resources.Elimino_tutte_le_bollette_regi, vbQuestion + vbYesNo, My.Resources.Attenzione) = vbNo Then Exit Sub
+                .Nuovo()
+            End With
+
+            CtrCentraliBollette1.New_Load(True)
+        End If
 
     End Sub
 
