@@ -13,12 +13,15 @@ Public Class frmEsportaUI
 
     Public Property nomeFileRelCer As String
 
+    Private esportazioneRiuscita As Boolean
+
     Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
         ' If Registra returns False, the dialog stays open and nothing is exported.
         If Not CtrEsportaUI1.Registra Then Exit Sub
         Me.nomeFileRelCer = txtNome.Text
 
         EsportaUI()
+        If Not esportazioneRiuscita Then Exit Sub
 
         ' Setting DialogResult on a modal form closes it.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -78,11 +81,12 @@ Public Class frmEsportaUI
     Public Sub EsportaUI()
         ' Every failing statement is skipped, and Err keeps the last error.
         On Error Resume Next
+        esportazioneRiuscita = False
         Dim cartella As String = TERMOLOG.Strumenti.Programma.GetTempFolder
         Panel1.Visible = True
         Panel1.BringToFront()
         Label2.Text = My.Resources.Resources._1_3_Copia_dei_file_fondamenta
-        Label2.Width = (Panel1.Width / 2) - (Label2.Width / 2)
+        Label2.Left = (Panel1.Width / 2) - (Label2.Width / 2)
         ' The designer sets the maximum to 3, one step per phase.
         ProgressBar1.Value = 1
         Me.Refresh()
@@ -114,11 +118,11 @@ Public Class frmEsportaUI
                 'da dettaglicalcolo
             ElseIf files(i).ToLower.Contains("dettaglicalcolo_") Then
                 'non devo salvare il dettaglio calcolo perchè deve prelevare i risultati dall'involucro sovrascritto poco sopra
-            ElseIf files(i).ToLower.Equals("grigliarisultati.xml") Then
+            ElseIf System.IO.Path.GetFileName(files(i)).ToLower.Equals("grigliarisultati.xml") Then
                 'non devo salvare GrigliaRisultati.xml carica da riferimento devo salvare GrigliaRisultati.xml contenente le colonne.xml (fareli sovrascrivere in esegui.simulazione)
             ElseIf files(i).ToLower.Contains("certificazione_output_") Then
                 'non salvo il file output perchè verrà modificato al momento della ricerca
-            ElseIf files(i).ToLower.StartsWith("gestioneproblematichecalcolo_") Then
+            ElseIf System.IO.Path.GetFileName(files(i)).ToLower.StartsWith("gestioneproblematichecalcolo_") Then
                 'non salvo il file GestioneProblematicheCalcolo perchè verrà il file specifico al momento della ricerca
             ElseIf files(i).ToLower.EndsWith("graficoprestazionienergetiche.png") Then
                 'l'immagine viene ricalcolata durante la ricerca del file xml
@@ -142,14 +146,14 @@ Public Class frmEsportaUI
             Dim commento As String = String.Empty
 
             Label2.Text = My.Resources.Resources._2_3_Estrazione_delle_unità_im
-            Label2.Width = (Panel1.Width / 2) - (Label2.Width / 2)
+            Label2.Left = (Panel1.Width / 2) - (Label2.Width / 2)
             ProgressBar1.Value = 2
             Me.Refresh()
             System.Windows.Forms.Application.DoEvents()
             clExport.EsportaUI(CtrEsportaUI1.ListaUIDaEliminare, cartella)
 
             Label2.Text = My.Resources.Resources._3_3_Salvataggio_del_file_fina
-            Label2.Width = (Panel1.Width / 2) - (Label2.Width / 2)
+            Label2.Left = (Panel1.Width / 2) - (Label2.Width / 2)
             ProgressBar1.Value = 3
             Me.Refresh()
             Dim r As Boolean = Strumenti.Zip.Comprimi(cartella, "*.*", nomeFileRelCer, False, commento, Nothing, False)
@@ -165,7 +169,14 @@ Public Class frmEsportaUI
             ' it.
             System.IO.Directory.Delete(cartella, True)
 
-            MsgBox(My.Resources.Resources.Esportazione_conclusa, MsgBoxStyle.Information, My.Resources.Resources.Esportazione)
+            ' Only a failed save stops the dialog: the extraction skips what it cannot read. On a
+            ' failure Comprimi puts the name of the file it stopped at in commento.
+            esportazioneRiuscita = r
+            If r Then
+                MsgBox(My.Resources.Resources.Esportazione_conclusa, MsgBoxStyle.Information, My.Resources.Resources.Esportazione)
+            Else
+                MsgBox(My.Resources.Resources.Errore0 & commento, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+            End If
         Else
             MsgBox(My.Resources.Resources.Errore0 & Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
         End If
