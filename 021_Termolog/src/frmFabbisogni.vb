@@ -43,14 +43,14 @@ Public Class frmFabbisogni
     Public Property SelectedTab As E_TAB = E_TAB.INVOLUCRO
 
     ''' <summary>
-    ''' Both Select blocks act on the newly selected index, which maps to E_TAB by value, so tab
-    ''' order and enum order must stay aligned.
+    ''' Both Select blocks act on the newly selected page, which IndiceTab maps to E_TAB, so a
+    ''' removed page does not shift the cases.
     ''' </summary>
     Private Sub TabControlAdv1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControlAdv1.SelectedIndexChanged
         On Error Resume Next
 
         ' svuota le eventuali finestre per ottimizzare la memoria da parte del framework
-        Select Case TabControlAdv1.SelectedIndex
+        Select Case IndiceTab()
             ' The chart of the tab being opened is emptied and then reloaded below, rather than
             ' kept alive between visits.
             Case 0
@@ -81,7 +81,7 @@ Public Class frmFabbisogni
                 End If
         End Select
 
-        Select Case TabControlAdv1.SelectedIndex
+        Select Case IndiceTab()
             Case 0
                 ' A set flag means the control exists and has run Init, so only the chart is
                 ' rebuilt; an unset flag means the first visit, which creates and loads the
@@ -89,46 +89,56 @@ Public Class frmFabbisogni
                 If fattoINVOLUCRO Then
                     ctrFabbisogno.ReloadGrafico()
                 Else
-                    Mostra(TabControlAdv1.SelectedIndex)
+                    Mostra(IndiceTab())
                 End If
                 Me.Text = My.Resources.Calcolo_di_fabbisogno
             Case 1
                 If fattoPROGETTO_INVERNALE Then
                     ctrProgetto_H.ReloadGrafico()
                 Else
-                    Mostra(TabControlAdv1.SelectedIndex)
+                    Mostra(IndiceTab())
                 End If
                 Me.Text = My.Resources.Calcolo_di_progetto_invernale
             Case 2
                 If fattoPROGETTO_ESTIVO Then
                     ctrProgetto_C.ReloadGrafico()
                 Else
-                    Mostra(TabControlAdv1.SelectedIndex)
+                    Mostra(IndiceTab())
                 End If
                 Me.Text = My.Resources.Calcolo_di_progetto_estivo
             Case 3
                 If fattoILLUMINAZIONE Then
                     ctrIlluminazione.ReloadGrafico()
                 Else
-                    Mostra(TabControlAdv1.SelectedIndex)
+                    Mostra(IndiceTab())
                 End If
                 Me.Text = My.Resources.Calcolo_del_fabbisogno_di_ener
             Case 4
                 If fattoFLDm Then
                     ctrFLDm.ReloadGrafico()
                 Else
-                    Mostra(TabControlAdv1.SelectedIndex)
+                    Mostra(IndiceTab())
                 End If
                 Me.Text = "Fattore di luce diurna medio"
         End Select
     End Sub
 
+    Private Function IndiceTab() As Integer
+        Dim pagina As TabPageAdv = TabControlAdv1.SelectedTab
+        If pagina Is TabPageAdv_Fabbisogno Then Return E_TAB.INVOLUCRO
+        If pagina Is TabPageAdv_Progetto_H Then Return E_TAB.PROGETTO_INVERNALE
+        If pagina Is TabPageAdv_Progetto_C Then Return E_TAB.PROGETTO_ESTIVO
+        If pagina Is TabPageAdv_Illuminazione Then Return E_TAB.ILLUMINAZIONE
+        If pagina Is TabPageAdv_FLDm Then Return E_TAB.FLDM
+        Return -1
+    End Function
+
     Private Sub btnEspCompleta_Click(sender As Object, e As EventArgs) Handles btnEspCompleta.Click
-        Select Case TabControlAdv1.SelectedIndex
+        Select Case IndiceTab()
             Case 0
                 ctrFabbisogno.Esporta_Completa()
             Case 1
-                ctrProgetto_H.Esporta_Completa()
+                If ctrProgetto_H IsNot Nothing Then ctrProgetto_H.Esporta_Completa()
             Case 2
                 ctrProgetto_C.Esporta_Completa()
             Case 3
@@ -143,11 +153,11 @@ Public Class frmFabbisogni
     ''' nothing, matching the enabling rule in Mostra.
     ''' </summary>
     Private Sub btnEspCompatta_Click(sender As Object, e As EventArgs) Handles btnEspCompatta.Click
-        Select Case TabControlAdv1.SelectedIndex
+        Select Case IndiceTab()
             Case 0
                 ctrFabbisogno.Esporta_Compatta_Involucro_Progetto_H()
             Case 1
-                ctrProgetto_H.Esporta_Compatta_Involucro_Progetto_H()
+                If ctrProgetto_H IsNot Nothing Then ctrProgetto_H.Esporta_Compatta_Involucro_Progetto_H()
             Case 2
 
             Case 3
@@ -158,11 +168,11 @@ Public Class frmFabbisogni
     End Sub
 
     Private Sub btnStampa_Click(sender As Object, e As EventArgs) Handles btnStampa.Click
-        Select Case TabControlAdv1.SelectedIndex
+        Select Case IndiceTab()
             Case 0
                 ctrFabbisogno.Stampa()
             Case 1
-                ctrProgetto_H.Stampa()
+                If ctrProgetto_H IsNot Nothing Then ctrProgetto_H.Stampa()
             Case 2
                 ctrProgetto_C.Stampa()
             Case 3
