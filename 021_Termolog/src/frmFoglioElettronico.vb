@@ -16,6 +16,15 @@ Public Class frmFoglioElettronico
         Dim excelEngine As New Syncfusion.XlsIO.ExcelEngine
         Dim excelApplication As Syncfusion.XlsIO.IApplication = excelEngine.Excel
         Dim excelWorkbook As Syncfusion.XlsIO.IWorkbook = excelApplication.Workbooks.Open(nomeTemplate)
+        If Err.Number <> 0 OrElse excelWorkbook Is Nothing Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, "TERMOLOG")
+            excelEngine.Dispose()
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+        For Each vecchia As GridControl In griglie
+            vecchia.Dispose()
+        Next
         griglie.Clear()
         tabBarSplitterControl.TabBarPages.Clear()
         frm = New frmStatus
@@ -112,6 +121,7 @@ Public Class frmFoglioElettronico
         On Error Resume Next
         Dim grid As Syncfusion.Windows.Forms.Grid.GridControl
         ' Works because griglie and the tab pages share the same order.
+        If tabBarSplitterControl.ActivePageIndex < 0 OrElse tabBarSplitterControl.ActivePageIndex >= griglie.Count Then Exit Sub
         grid = griglie(tabBarSplitterControl.ActivePageIndex)
         grid.Model.Properties.PrintFrame = False
         Dim printDoc As New GridPrintDocumentAdv(grid)
@@ -146,14 +156,20 @@ Public Class frmFoglioElettronico
         On Error Resume Next
         Dim grid As GridControl
         ' The export covers only the grid on the active tab.
+        If tabBarSplitterControl.ActivePageIndex < 0 OrElse tabBarSplitterControl.ActivePageIndex >= griglie.Count Then Exit Sub
         grid = griglie(tabBarSplitterControl.ActivePageIndex)
         Dim gridToExcelConverter As New Syncfusion.GridExcelConverter.GridExcelConverterControl
         Dim opens As New SaveFileDialog
         opens.Filter = My.Resources.File_di_Excel_xls_xls
         opens.DefaultExt = ".xls"
         If opens.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            Err.Clear()
             gridToExcelConverter.GridToExcel(grid.Model, opens.FileName)
-            MsgBox(My.Resources.Salvataggio_effettuato0, MsgBoxStyle.Information, "TERMOLOG")
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Critical, "TERMOLOG")
+            Else
+                MsgBox(My.Resources.Salvataggio_effettuato0, MsgBoxStyle.Information, "TERMOLOG")
+            End If
         End If
     End Sub
 
