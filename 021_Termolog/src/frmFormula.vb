@@ -42,7 +42,12 @@ Public Class frmFormula
         End If
 
 
-        Call Registra()
+        ' Registra gives False when the write fails; writeOnDB logs the error itself.
+        Dim registrato As Boolean = Registra()
+        If Not registrato Then
+            MsgBox(My.Resources.Errore, MsgBoxStyle.Critical, My.Resources.Attenzione)
+            Exit Sub
+        End If
         Me.DialogResult = DialogResult.OK
         Me.Close()
 
@@ -91,7 +96,13 @@ Public Class frmFormula
         If pId = 0 Then Exit Sub
 
         Dim formula As New Archivi.Elementi.Formula
-        Call formula.readFromDB(pId, Nothing)
+        ' readFromDB logs its own errors and gives 0 when the formula could not be read.
+        If formula.readFromDB(pId, Nothing) = 0 Then
+            MsgBox(My.Resources.Errore, MsgBoxStyle.Critical, My.Resources.Attenzione)
+            Me.DialogResult = DialogResult.Cancel
+            Me.Close()
+            Exit Sub
+        End If
 
         txtNome.Text = formula.Nome
         txtA.Text = formula.A
@@ -107,9 +118,10 @@ Public Class frmFormula
         End If
         chkDoppia.Checked = formula.Doppia
         chkLeggera.Checked = formula.Leggera
+        chkDoppia.Enabled = (cmbTipo.SelectedIndex = 0)
+        chkLeggera.Enabled = (cmbTipo.SelectedIndex = 0) And chkDoppia.Checked
     End Sub
-    Public Sub Registra()
-        On Error Resume Next
+    Public Function Registra() As Boolean
         Dim f As New Archivi.Elementi.Formula
         f.Nome = txtNome.Text
         If IsNumeric(txtA.Text) Then f.A = CDbl(txtA.Text)
@@ -123,8 +135,8 @@ Public Class frmFormula
         f.Id = pId
         f.Doppia = chkDoppia.Checked
         f.Leggera = chkLeggera.Checked
-        Call f.writeOnDB(Nothing)
-    End Sub
+        Return f.writeOnDB(Nothing) <> 0
+    End Function
     Private Sub KeyPress_NumericTextBox2(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtA.KeyPress, txtB.KeyPress, txtC.KeyPress, txtD.KeyPress
 
         e.Handled = Decimali.txtNumbersWithDecimalAndNegative(e.KeyChar, CType(sender, TextBox).Text, CChar(Trim(Programma.Sep_Dec)))
