@@ -28,6 +28,7 @@ Public Class frmFormule
         ' formula".
         Dim MyFrm As New frmFormula(pNomeDB, 0)
         If MyFrm.ShowDialog = Windows.Forms.DialogResult.OK Then Mostra()
+        MyFrm.Dispose()
     End Sub
 
     Private Sub btnModifica_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnModifica.Click
@@ -38,6 +39,7 @@ Public Class frmFormule
         If id > 0 Then
             Dim MyFrm As New frmFormula(pNomeDB, id)
             If MyFrm.ShowDialog = Windows.Forms.DialogResult.OK Then Mostra()
+            MyFrm.Dispose()
         Else
             MsgBox(My.Resources.Seleziona_un_elemento_da_modif0, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
@@ -49,10 +51,14 @@ Public Class frmFormule
         If id > 0 Then
             If MsgBox(My.Resources.Elimino_la_formula_selezionata, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
 
-            ' The row is removed only when Elimina returns nonzero. The list is not reloaded after
-            ' a delete.
+            ' The row is removed only when Elimina returns nonzero; 0 means the delete failed (Elimina
+            ' logs the error). The list is not reloaded after a delete.
             Dim eliminato As Integer = Formule.Elimina(Nothing, id)
-            If eliminato <> 0 Then ListView1.SelectedItems(0).Remove()
+            If eliminato = 0 Then
+                MsgBox(My.Resources.Errore, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                Exit Sub
+            End If
+            ListView1.SelectedItems(0).Remove()
 
         Else
             MsgBox(My.Resources.Seleziona_un_elemento_da_elimi, MsgBoxStyle.Information, My.Resources.Attenzione)
@@ -70,6 +76,7 @@ Public Class frmFormule
         If id > 0 Then
             Dim MyFrm As New frmFormula(pNomeDB, id) With {.Duplica = True}
             If MyFrm.ShowDialog = Windows.Forms.DialogResult.OK Then Mostra()
+            MyFrm.Dispose()
         Else
             MsgBox(My.Resources.Seleziona_un_elemento_da_dupli, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
