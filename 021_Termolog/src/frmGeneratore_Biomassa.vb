@@ -26,8 +26,12 @@ Public Class frmGeneratore_Biomassa
         SettaForm()
     End Sub
     Private Sub SettaForm()
-        On Error Resume Next
-        CtrGEN_Biomassa1.New_Load(istanzaGeneratore)
+        Try
+            CtrGEN_Biomassa1.New_Load(istanzaGeneratore)
+        Catch ex As Exception
+            OK_Button.Enabled = False
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Attenzione)
+        End Try
     End Sub
     Private Function RegistraGeneratore() As Boolean
         Return CtrGEN_Biomassa1.RegistraGeneratore()
