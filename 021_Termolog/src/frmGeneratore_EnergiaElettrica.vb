@@ -36,13 +36,16 @@ Public Class frmGeneratore_EnergiaElettrica
     End Function
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        On Error Resume Next
+        On Error GoTo ErroreRegistrazione
         ' A failed save keeps the dialog open and leaves DialogResult unset.
         If Not RegistraGeneratore() Then
             Exit Sub
         End If
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
+        Exit Sub
+ErroreRegistrazione:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
     End Sub
 
     Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
