@@ -186,7 +186,6 @@ Partial Public Class frmIbrido
             End If
         End Get
         Set(value As Double)
-            txtTetaCutOffRisc.Value = value
             If txtTetaCutOffRisc.Enabled Then
                 txtTetaCutOffRisc.Value = value
             ElseIf txtTetaCutOffRev.Enabled Then
@@ -279,7 +278,7 @@ Partial Public Class frmIbrido
         cmbPDC2Raff.Text = cmbPDC2Risc.Text
 
         If chkIbridoRisc.Checked Then
-            cmbRisc_IdronicoRisc.Text = cmbPDC1Risc.Text
+            cmbRisc_IdronicoRisc.Text = cmbPDC2Risc.Text
         End If
     End Sub
     Private Sub cmbPDC1Raff_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbPDC1Raff.SelectedIndexChanged
@@ -293,7 +292,7 @@ Partial Public Class frmIbrido
         On Error Resume Next
         cmbPDC2Risc.Text = cmbPDC2Raff.Text
         If chkIbridoRisc.Checked Then
-            cmbRisc_IdronicoRisc.Text = cmbPDC1Risc.Text
+            cmbRisc_IdronicoRisc.Text = cmbPDC2Risc.Text
         End If
     End Sub
 
