@@ -55,14 +55,14 @@ Public Class frmImportaBolletta
         On Error Resume Next
 
         Dim stream As FileStream
-        stream = New FileStream(pNomeFile, FileMode.Open)
+        stream = New FileStream(pNomeFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         If IsNothing(stream) Then
             MsgBox(My.Resources.impD_il_file_non_e_accessibile_, MsgBoxStyle.Information, My.Resources.Attenzione)
             pNomeFile = ""
             Exit Sub
         End If
         pIsCSV = pNomeFile.ToLower.EndsWith(".csv")
-        Dim xx(stream.Length) As Byte
+        Dim xx(stream.Length - 1) As Byte
         stream.Read(xx, 0, stream.Length)
         stream.Close()
 
@@ -99,7 +99,7 @@ Public Class frmImportaBolletta
             Dim gridModel As New GridModel()
             GridXlsConverter.ExcelToGrid(worksheet, gridModel)
             If gridModel.ColCount > gridBollette.ColCount Then
-                gridBollette.Cols.InsertRange(gridBollette.ColCount, gridModel.ColCount - gridBollette.ColCount)
+                gridBollette.Cols.InsertRange(gridBollette.ColCount + 1, gridModel.ColCount - gridBollette.ColCount)
             End If
 
             For r2 As Integer = 1 To gridModel.RowCount
@@ -302,7 +302,7 @@ Public Class frmImportaBolletta
         ' given day is kept.
         Dim dic As Generic.SortedList(Of Integer, Tuple(Of Integer, Double)) = New Generic.SortedList(Of Integer, Tuple(Of Integer, Double))
         Dim a, b As String
-        Dim n As Single
+        Dim n As Double
         Dim dmax As Integer
         Dim dmin As Integer
 
@@ -314,10 +314,10 @@ Public Class frmImportaBolletta
         dmax = Integer.MinValue
 
         Dim colData, colLettura, colPdr, colPod, colF1, colF2, colF3, colF4, colF5, colF6 As Integer
-        Dim pcum As Double
+        Dim pcum, vPrec As Double
 
         If pIsCSV Then
-            For c As Integer = iin To gridBollette.ColCount
+            For c As Integer = 1 To gridBollette.ColCount
                 If pIsCSV_Gas Then
                     If gridBollette(1, c).Text.ToLower = "data lettura" Then colData = c
                     If gridBollette(1, c).Text.ToLower = "lettura" Then colLettura = c
@@ -359,6 +359,7 @@ Public Class frmImportaBolletta
 
                 ' CDate parses with the current culture. The spreadsheet branch uses fixed formats
                 ' instead.
+                If Not IsDate(a) Then Continue For
                 Dim dt As Date = CDate(a)
 
                 ' Assigning the OADate to an Integer rounds it, so a date with a time part can
@@ -382,14 +383,14 @@ Public Class frmImportaBolletta
             Dim i As Date = Date.FromOADate(dmin)
             Dim dataFine As Date = Date.FromOADate(dmax)
 
-            ' Both ends are moved to the first of their month. Adding one month to the end makes
-            ' the last month complete.
+            ' Both ends are moved to the first of their month. Adding one month to the end, less
+            ' one day, makes the last month complete.
             i = New Date(i.Year, i.Month, 1)
             dataFine = New Date(dataFine.Year, dataFine.Month, 1)
             dataFine = dataFine.AddMonths(1)
 
             dmin = i.ToOADate
-            dmax = dataFine.ToOADate
+            dmax = dataFine.ToOADate - 1
 
             Dim mese As Integer = -1
             Dim anno As Integer = -1
@@ -398,15 +399,15 @@ Public Class frmImportaBolletta
             bolletta = Nothing
 
 
-            ' Walks every day from the first of the month of the earliest reading to the first of
-            ' the month after the latest one. A new bill starts whenever the month or year
-            ' changes, so that last day also opens one more bill covering a single day.
+            ' Walks every day from the first of the month of the earliest reading to the last day
+            ' of the month of the latest one. A new bill starts whenever the month or year
+            ' changes.
             For j As Integer = dmin To dmax
                 Dim a1 As Date = Date.FromOADate(j)
 
                 If mese <> a1.Month OrElse anno <> a1.Year Then
 
-                    pcum = 0
+                    pcum = If(bolletta Is Nothing, 0, vPrec)
 
                     bolletta = New TERMOLOG.Archivi.DIAGNOSI.clBolletta
                     bolletta.POD = If(pIsCSV_Gas, mypdr, mypod)
@@ -487,12 +488,13 @@ Public Class frmImportaBolletta
                     v = vd + (va - vd) * (j - di) / (da - di)
                 End If
 
-                ' pcum is reset to 0 at each new month, so it takes the first day's interpolated
-                ' value. Consumo1 is therefore the reading on the latest day seen minus the
-                ' reading on the month's first day.
+                ' pcum starts each month at the previous month's last interpolated value. In the
+                ' first month it takes the first day's interpolated value. Consumo1 is therefore
+                ' the reading on the latest day seen minus that starting reading.
                 If pcum = 0 Then pcum = v
                 bolletta.Al = a1
                 bolletta.Consumo1 = v - pcum
+                vPrec = v
 
                 mese = a1.Month
                 anno = a1.Year
@@ -610,9 +612,9 @@ Public Class frmImportaBolletta
     Public Sub EsportaEsempio(ByVal griglia As Syncfusion.Windows.Forms.Grid.GridControl)
         On Error Resume Next
 
-        griglia.RowCount = 0
+        griglia.RowCount = 1
         griglia.ColCount = 14
-        Dim i As Integer
+        Dim i As Integer = 1
         For j As Integer = 1 To griglia.ColCount
             griglia(i, j).CellValueType = GetType(String)
             griglia(i, j).BackColor = Color.WhiteSmoke
@@ -620,6 +622,7 @@ Public Class frmImportaBolletta
             griglia(i, j).HorizontalAlignment = GridHorizontalAlignment.Center
             griglia(i, j).Borders.Bottom = New GridBorder(GridBorderStyle.Flat, Color.Gray, GridBorderWeight.Thin)
         Next
+        i = 0
 
         Dim esempio As New List(Of String)
         esempio.Add("01/01/2015;31/01/2015;1020;1275;75;25")
@@ -776,8 +779,7 @@ Public Class frmImportaBolletta
 
         End If
 
-        ' 2 skips the header row in row 1. Registra reads this value as its first row and, for CSV
-        ' files, as its first column.
+        ' 2 skips the header row in row 1. Registra reads this value as its first row.
         iin = IIf(chkSaltaPrimaRiga.Checked, 2, 1)
 
 
@@ -812,10 +814,10 @@ Public Class frmImportaBolletta
 
     Private Sub llModificaFile_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llModificaFile.LinkClicked
         If pNomeFile <> "" Then
-            ' This blocks the dialog until the opened program exits. The file is then re-read so
-            ' that edits show up.
+            ' When a new process is started, this blocks the dialog until it exits. The file is
+            ' then re-read so that edits show up.
             Dim p1 As Process = Process.Start(pNomeFile)
-            p1.WaitForExit()
+            If p1 IsNot Nothing Then p1.WaitForExit()
             Importa_XLS()
         End If
     End Sub
@@ -825,7 +827,7 @@ Public Class frmImportaBolletta
     Private Sub gridBollette_DoubleClick(sender As Object, e As EventArgs) Handles gridBollette.DoubleClick
         If pNomeFile <> "" Then
             Dim p1 As Process = Process.Start(pNomeFile)
-            p1.WaitForExit()
+            If p1 IsNot Nothing Then p1.WaitForExit()
             ' Importa also resets the zoom to 100.
             Importa()
         End If
