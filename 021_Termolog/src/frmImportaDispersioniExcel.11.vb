@@ -213,7 +213,7 @@ Partial Public Class frmImportaDispersioniExcel
                 '-------------------------
             Case TipoStrutturaDaEnumAStringa(E_TIPO_STRUTTURA.SOFFITTO), TipoStrutturaDaEnumAStringa(E_TIPO_STRUTTURA.COPERTURA)
                 '-------------------------
-                Select Case (tipologiaStrutturaB)
+                Select Case (tipologiaStrutturaA)
                     Case 0
                         K = CTIR15_bis.GetU_Prospetto5(tipologiaStrutturaB, zonaStruttura, annoStruttura, spessore)
                     Case 1
@@ -384,20 +384,20 @@ Partial Public Class frmImportaDispersioniExcel
         Dim index_min_vetro As Integer
         Dim index_max_vetro As Integer
 
-        If (Uvetro >= Uvetro5(0) And Uvetro <= Uvetro5(Uvetro5.Length - 1)) Then
+        If (Uvetro <= Uvetro5(0) And Uvetro >= Uvetro5(Uvetro5.Length - 1)) Then
 
             For i = 0 To Uvetro5.Length - 2
-                If Uvetro >= Uvetro5(i) And Uvetro <= Uvetro5(i + 1) Then
+                If Uvetro <= Uvetro5(i) And Uvetro >= Uvetro5(i + 1) Then
                     index_min_vetro = i
                     index_max_vetro = i + 1
                     Exit For
                 End If
             Next
         Else
-            If Uvetro <= Uvetro5(0) Then
+            If Uvetro >= Uvetro5(0) Then
                 index_min_vetro = 0 : index_max_vetro = 1
 
-            ElseIf Uvetro >= Uvetro5(Uvetro5.Length - 1) Then
+            ElseIf Uvetro <= Uvetro5(Uvetro5.Length - 1) Then
                 index_max_vetro = Uvetro5.Length - 1
                 index_min_vetro = Uvetro5.Length - 2
             End If
