@@ -138,7 +138,7 @@ Partial Public Class frmImportaDispersioniExcel
             ' so changes made there reach the grid. If Process.Start returns Nothing because no
             ' new process was started, the file is reimported at once.
             Dim ps As Process = Process.Start(pNomeFile)
-            If ps IsNot Nothing Then ps.WaitForExit()
+            If ps IsNot Nothing Then ps.WaitForExit() : ps.Dispose()
             Importa_XLS()
         End If
     End Sub
@@ -146,7 +146,7 @@ Partial Public Class frmImportaDispersioniExcel
     Private Sub gridDispersioni_DoubleClick(sender As Object, e As EventArgs) Handles gridDispersioni.DoubleClick
         If pNomeFile <> "" Then
             Dim ps As Process = Process.Start(pNomeFile)
-            If ps IsNot Nothing Then ps.WaitForExit()
+            If ps IsNot Nothing Then ps.WaitForExit() : ps.Dispose()
             Importa_XLS()
         End If
     End Sub
@@ -190,7 +190,7 @@ Partial Public Class frmImportaDispersioniExcel
         ' These collections are created before InitializeComponent and initForm, so they already
         ' exist while those run.
         spessoreMedioMuri = 0
-        elencodisp = New clCollezioneDispersioni_11300(pProgettoCorrente, pFolderTemp)
+        elencodisp = New clCollezioneDispersioni_11300(Progetto, cartellaTemp)
         iin = 2
         indiceZonaClimatica = 0
         incrementale = 0
