@@ -18,13 +18,13 @@ Partial Public Class frmImportaDispersioniExcel
             'ripristina lo zoom originale e il nome file
             zoom.zoomGrid("100")
             txtZoom.Text = "100"
-            fs = New FileStream(pNomeFile, FileMode.Open)
+            fs = New FileStream(pNomeFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             If IsNothing(fs) Then
                 MsgBox(My.Resources.impD_il_file_non_e_accessibile_)
                 pNomeFile = ""
                 Exit Sub
             End If
-            ReDim bytTemp(fs.Length)
+            ReDim bytTemp(fs.Length - 1)
 
             ' Legge tutto il contenuto del file in bytTemp
             fs.Read(bytTemp, 0, fs.Length)
@@ -57,7 +57,7 @@ Partial Public Class frmImportaDispersioniExcel
                 'This method converts Excel data to grid data.
                 converter.ExcelToGrid(sheet, data)
                 ' The grid widens to the widest sheet so far and never narrows.
-                If data.ColCount > gridDispersioni.ColCount Then gridDispersioni.Cols.InsertRange(gridDispersioni.ColCount, data.ColCount - gridDispersioni.ColCount)
+                If data.ColCount > gridDispersioni.ColCount Then gridDispersioni.Cols.InsertRange(gridDispersioni.ColCount + 1, data.ColCount - gridDispersioni.ColCount)
 
                 Dim r, c As Integer
                 For r = 1 To data.RowCount
@@ -80,6 +80,9 @@ Partial Public Class frmImportaDispersioniExcel
                 'aggiunge una riga di spaziatura
                 gridDispersioni.Rows.InsertRange(gridDispersioni.RowCount + 1, 1)
             Next
+
+            workbook.Close()
+            m.Dispose()
 
             'Riporta tutte le colonne a view only
             For x As Integer = 1 To gridDispersioni.ColCount
