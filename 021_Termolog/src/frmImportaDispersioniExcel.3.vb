@@ -266,13 +266,12 @@ Partial Public Class frmImportaDispersioniExcel
                 Dim Trovato As Boolean = False
                 ' Example: rooms of 20 m² × 2.7 m and 15 m² × 3.0 m give surface 35 m², volume 54
                 ' + 45 = 99 m³ and mean net height 99 / 35 ≈ 2.83 m. With a total surface of 0,
-                ' these Double divisions give NaN or infinity rather than an error.
+                ' the heights and gross volume are not written.
                 Dim zona_volume_netto As Double = 0 : Dim zona_sup_netta As Double = 0
                 For il As Integer = 0 To elencoZone_daImportareNomi_privodisuperficiecalcolata.Count - 1
 
-                    ' Name comparisons here are exact and case-sensitive, unlike the lower-case
-                    ' lookup in gb_Zone.
-                    If elencoZone_daImportareNomi_privodisuperficiecalcolata(il) = zona.Descrizione Then
+                    ' Name comparisons here are in lower case, like the lookup in gb_Zone.
+                    If elencoZone_daImportareNomi_privodisuperficiecalcolata(il).ToLower = zona.Descrizione.ToLower Then
                         zona_volume_netto += elencoZone_daImportareNomi_privodisuperficiecalcolata_SUPlorde(il)
                         Trovato = True
                     End If
@@ -280,7 +279,7 @@ Partial Public Class frmImportaDispersioniExcel
                 Next
                 For ir As Integer = 0 To elencoZone_daImportareNomi.Count - 1
 
-                    If elencoZone_daImportareNomi(ir) = zona.Descrizione Then
+                    If elencoZone_daImportareNomi(ir).ToLower = zona.Descrizione.ToLower Then
                         zona_sup_netta += elencoZone_daImportareSup(ir)
                         Trovato = True
                     End If
@@ -293,10 +292,12 @@ Partial Public Class frmImportaDispersioniExcel
                     ' using spessoreMedioMuri.
                     zona.SupLorda = SuperficieDaNettoALordo(zona_sup_netta, spessoreMedioMuri)
                     zona.VolumeNetto = zona_volume_netto
-                    zona.VolumeLordo = calcolaVolumeLordo(zona_sup_netta, zona_volume_netto / zona_sup_netta, spessoreMedioMuri)
+                    If zona_sup_netta <> 0 Then
+                        zona.VolumeLordo = calcolaVolumeLordo(zona_sup_netta, zona_volume_netto / zona_sup_netta, spessoreMedioMuri)
 
-                    zona.HMediaNetta = zona_volume_netto / zona_sup_netta
-                    zona.HMediaLorda = altezzaDaNettaALorda(zona.HMediaNetta, spessoreMedioMuri)
+                        zona.HMediaNetta = zona_volume_netto / zona_sup_netta
+                        zona.HMediaLorda = altezzaDaNettaALorda(zona.HMediaNetta, spessoreMedioMuri)
+                    End If
                     zona.writeOnDB(cn, nomeDb)
                 End If
             Next
@@ -308,7 +309,10 @@ Partial Public Class frmImportaDispersioniExcel
             ' The array order is ponte, finestra, copertura, parete, pavimento, soffitto, porta,
             ' cassonetto, which differs from the reset order above. Keep it when editing either
             ' line.
-            Archivi.Edificio.clCollezioneDispersioni_11300.caricaCodiciDispersioni(Archivi.ClGlobal.folderTemp, New Integer() {progressivoPonte, progressivoFinestra, progressivoCopertura, progressivoParete, progressivoPavimento, progressivoSoffitto, progressivoPorta, progressivoCassonetto})
+            Dim codiciDispersioni As Integer() = New Integer() {progressivoPonte, progressivoFinestra, progressivoCopertura, progressivoParete, progressivoPavimento, progressivoSoffitto, progressivoPorta, progressivoCassonetto}
+            Archivi.Edificio.clCollezioneDispersioni_11300.caricaCodiciDispersioni(Archivi.ClGlobal.folderTemp, codiciDispersioni)
+            progressivoPonte = codiciDispersioni(0) : progressivoFinestra = codiciDispersioni(1) : progressivoCopertura = codiciDispersioni(2) : progressivoParete = codiciDispersioni(3)
+            progressivoPavimento = codiciDispersioni(4) : progressivoSoffitto = codiciDispersioni(5) : progressivoPorta = codiciDispersioni(6) : progressivoCassonetto = codiciDispersioni(7)
             ' New losses are numbered after the highest existing crono. Example: a maximum of 41
             ' makes the first new one 42.
             crono = Archivi.Edificio.clCollezioneDispersioni_11300.GetMaxCrono(Archivi.ClGlobal.folderTemp) + 1
