@@ -605,6 +605,10 @@ Public Class frmImportaBolletta
         ' starts.
         Dim SpaceDirec As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Progetti, "esempio_formato_termolog.xls")
         TERMOLOG.Strumenti.Griglia.EsportaXLS(GridControl1, SpaceDirec, TERMOLOG.Archivi.Globale.folderTemp, True, False)
+        ' EsportaXLS skips its own errors, so a missing file is what tells of a failed export.
+        If Not IO.File.Exists(SpaceDirec) Then
+            MsgBox(My.Resources.impD_il_file_non_e_accessibile_, MsgBoxStyle.Critical, My.Resources.Aiuto)
+        End If
 
         Me.Cursor = Cursors.Default
     End Sub

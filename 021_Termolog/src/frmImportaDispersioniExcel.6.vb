@@ -143,8 +143,12 @@ Partial Public Class frmImportaDispersioniExcel
 
         Dim filename As String =
         System.IO.Path.Combine(Termolog.Strumenti.Programma.Folder_Progetti, "esempio_formato_termolog.xls")
-        ' The sample file is written into the projects folder under a fixed name.
+        ' The sample file is written into the projects folder under a fixed name. EsportaXLS
+        ' skips its own errors, so a missing file is what tells of a failed export.
         Call TERMOLOG.Strumenti.Griglia.EsportaXLS(GridControl1, filename, TERMOLOG.Archivi.Globale.folderTemp, True, True)
+        If Not System.IO.File.Exists(filename) Then
+            MsgBox(My.Resources.impD_il_file_non_e_accessibile_, MsgBoxStyle.Critical, My.Resources.Aiuto)
+        End If
 
         Cursor = Cursors.Default
 
