@@ -68,7 +68,7 @@ Public Class frmImportaExcel
 
 
     Private Sub Anteprima()
-        On Error Resume Next
+        On Error GoTo ErroreAnteprima
 
         Strumenti.Griglia.initGriglia(gridCondominio, Color.WhiteSmoke, New BrushInfo(Color.FromArgb(213, 220, 226)))
         Strumenti.Griglia.PulisciGriglia(gridCondominio)
@@ -94,7 +94,7 @@ Public Class frmImportaExcel
                     currentRow = currentReader.ReadFields()
                     ' Grid rows and columns are 1-based. Field i-1 goes to column i, so a line
                     ' "A;B;C" fills columns 1 to 3 of row indice.
-                    gridCondominio.ColCount = currentRow.Length
+                    If indice = 1 OrElse currentRow.Length > gridCondominio.ColCount Then gridCondominio.ColCount = currentRow.Length
                     gridCondominio.RowCount += 1
                     For i As Integer = 1 To currentRow.Length()
                         gridCondominio(indice, i).Text = currentRow(i - 1)
@@ -110,6 +110,11 @@ Public Class frmImportaExcel
         End If
         ' The preview is read-only.
         gridCondominio.BrowseOnly = True
+        Exit Sub
+
+ErroreAnteprima:
+        Strumenti.Griglia.PulisciGriglia(gridCondominio)
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
 
     End Sub
 
