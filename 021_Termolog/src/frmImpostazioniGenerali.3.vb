@@ -425,6 +425,8 @@ Partial Public Class frmImpostazioniGenerali
 
     Private Sub btnVerificaCloud_Click(sender As Object, e As EventArgs) Handles btnVerificaCloud.Click
 
+        If BackgroundWorker1.IsBusy Then Exit Sub
+
         Dim msgErrore As String = ""
         If Not Programma.ConnessoInternet(True, msgErrore) Then Exit Sub
 
@@ -436,7 +438,7 @@ Partial Public Class frmImpostazioniGenerali
         ' Refresh and DoEvents paint the progress bar before the worker starts.
         Refresh()
         Application.DoEvents()
-        BackgroundWorker1.RunWorkerAsync()
+        BackgroundWorker1.RunWorkerAsync(New String() {Me.txtEmail.Text, Me.txtPwd.Text})
 
     End Sub
 
@@ -477,7 +479,8 @@ Partial Public Class frmImpostazioniGenerali
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        If Not Abilitazione.EseguiLogIN(Me.txtEmail.Text, Me.txtPwd.Text) Then
+        Dim credenziali As String() = DirectCast(e.Argument, String())
+        If Not Abilitazione.EseguiLogIN(credenziali(0), credenziali(1)) Then
             Exit Sub
         End If
     End Sub
