@@ -286,7 +286,7 @@ Partial Public Class frmInserisciStruttura
         cmbDir.Highlighted = True
 
         Select Case strutturaAttuale.Tipo
-            Case 1, 2, 10
+            Case 1, 2, 5, 10
                 cmbDir.ComboBox.SelectedIndex = 0
                 ' A buried wall has no orientation. Direction is forced to "-" and the roof combo
                 ' is hidden.
@@ -337,9 +337,6 @@ Partial Public Class frmInserisciStruttura
                 cmbNo.Enabled = False
                 ' The back colour is matched to the form so the disabled count reads as inactive.
                 cmbNo.BackColor = Me.BackColor
-
-            Case 5
-                cmbDir.ComboBox.SelectedIndex = 0
         End Select
         ' This runs last, once the direction and count combos hold their final selections.
         CaricaDimensioniStruttura()
