@@ -187,7 +187,7 @@ Partial Public Class ctrZONA_2013
         End If
     End Sub
     Private Sub RadioGGAnno_11300_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioGGAnno_11300.EnabledChanged
-        txtGGAnno_11300.Enabled = RadioAnnoIntero_11300.Enabled
+        txtGGAnno_11300.Enabled = RadioGGAnno_11300.Enabled
     End Sub
     Private Sub RadioUmDeum_Semplificato_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioUmDeum_Semplificato.CheckedChanged, RadioUmDeum_Dettagliato.CheckedChanged
         On Error Resume Next
