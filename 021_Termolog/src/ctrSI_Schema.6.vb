@@ -207,9 +207,9 @@ Partial Public Class ctrSI_Schema
         ' With zero or one unit np stays 1. Otherwise pagina must be nonzero, because Double
         ' division by zero gives Infinity and CInt then throws OverflowException.
         If TERMOLOG.Archivi.ClGlobal.edificio.UnitàImmobiliari.Count > 1 Then
-            ' CInt rounds halves to even. 25 units with pagina 10 give 2.5 + 0.5 = 3.0, so 3
-            ' pages; 20 units give 2.5, so 2 pages.
-            np = CInt(0.5 + TERMOLOG.Archivi.ClGlobal.edificio.UnitàImmobiliari.Count / pagina)
+            ' The page count is rounded up. 25 units with pagina 10 give 2.5, so 3
+            ' pages; 20 units give 2.0, so 2 pages.
+            np = CInt(Math.Ceiling(TERMOLOG.Archivi.ClGlobal.edificio.UnitàImmobiliari.Count / pagina))
         End If
 
         Me.SuspendLayout()
@@ -330,10 +330,10 @@ Partial Public Class ctrSI_Schema
                 For y As Integer = 0 To SI.Count - 1
                     ramificazione = GetRam_di_SI_H_corrente(SI(y).GUID, zona, True, False)
 
-                    ' IIf evaluates both branches, so NPriorita_SI_utilizzato is read even when
-                    ' priorities are off. The key is the priority minus 1 when priorities are on,
+                    ' If evaluates only the chosen branch, so NPriorita_SI_utilizzato is read only
+                    ' when priorities are on. The key is the priority minus 1 when priorities are on,
                     ' else the position y.
-                    S.Add(IIf(zona.boolSI_H_ConPriorita, CType(ramificazione, TERMOLOG.Archivi.cl_Ramificazione).NPriorita_SI_utilizzato - 1, y), SI(y))
+                    S.Add(If(zona.boolSI_H_ConPriorita, CType(ramificazione, TERMOLOG.Archivi.cl_Ramificazione).NPriorita_SI_utilizzato - 1, y), SI(y))
                 Next
 
                 ' S(k) looks up by key, not by position, so the loop runs over the keys
@@ -361,7 +361,7 @@ Partial Public Class ctrSI_Schema
     End Function
     ''' <summary>
     ''' Same as getCentraliH for cooling, skipping zones with RAFFassente. There is no On Error
-    ''' here, so a duplicate key, a missing key in S(k) or a Nothing branch raises to the caller.
+    ''' here, so a duplicate key or, with priorities on, a Nothing branch raises to the caller.
     ''' </summary>
     Private Function getCentraliC(ui As String) As List(Of String)
         Dim nomi As New List(Of String)
@@ -386,12 +386,12 @@ Partial Public Class ctrSI_Schema
                 For y As Integer = 0 To SI.Count - 1
                     ramificazione = GetRam_di_SI_C_corrente(SI(y).GUID, zona, True, False)
 
-                    S.Add(IIf(zona.boolSI_C_ConPriorita, CType(ramificazione, TERMOLOG.Archivi.cl_Ramificazione).NPriorita_SI_utilizzato - 1, y), SI(y))
+                    S.Add(If(zona.boolSI_C_ConPriorita, CType(ramificazione, TERMOLOG.Archivi.cl_Ramificazione).NPriorita_SI_utilizzato - 1, y), SI(y))
 
                 Next
 
 
-                For k As Integer = 0 To S.Count - 1
+                For Each k As Integer In S.Keys
                     If IdZonaSelezionata <> 0 Or zona.Get_Utilizza_Un_SI_C(S(k).GUID, "STATODIFATTO") Then
                         'aggiungo tutte le centrali servite da sif
                         If Not centrali Is Nothing Then
