@@ -566,7 +566,10 @@ Partial Public Class frmInserisciStruttura
 
         ' The record is deleted from the database before the node leaves the tree. There is no
         ' undo after confirmation.
-        clCollezioneAggetti_11300.Elimina(Programma.Nome_dbRelazioneCorrente(folderTemp), Id)
+        If Not clCollezioneAggetti_11300.Elimina(Programma.Nome_dbRelazioneCorrente(folderTemp), Id) Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
 
         trvAlbero.Nodes.Remove(trvAlbero.SelectedNode)
     End Sub
@@ -661,7 +664,7 @@ Partial Public Class frmInserisciStruttura
                 Return i - 1
             End If
         Next
-        Return 0
+        Return m
     End Function
     Private Sub ApportiSolari_EliminaAggettoDaGriglia()
         On Error Resume Next
@@ -709,6 +712,7 @@ Partial Public Class frmInserisciStruttura
         Else
             rowadd = rowadd + 1
         End If
+        If rowadd > GridApporti.RowCount Then GridApporti.RowCount = rowadd
 
         Dim aggetto As New clAggetto
         ' The archive entry is read by the node's description text, not by the Id kept in the node

@@ -499,7 +499,10 @@ Partial Public Class frmInserisciStrutturaIG
 
         Dim i_Codice As Int32 = CInt(Me.trvAlbero.SelectedNode.Name)
         ' The record is deleted from the archive before its node leaves the tree.
-        Archivi.Edificio.clCollezioneAggetti_11300.Elimina(ClGlobal.File_DB, i_Codice)
+        If Not Archivi.Edificio.clCollezioneAggetti_11300.Elimina(ClGlobal.File_DB, i_Codice) Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, "TERMOLOG")
+            Return
+        End If
         Me.trvAlbero.Nodes.Remove(Me.trvAlbero.SelectedNode) 'cancellalo in albero
 
         Apporti_ImmagineSfondo()
