@@ -137,7 +137,7 @@ Partial Public Class frmInserisciStruttura
         On Error Resume Next
 
         ' Only rows with a description in column 1 are deleted, so empty rows are ignored.
-        If GridApporti(GridApporti.CurrentCell.RowIndex, 1).Text <> "" And e.KeyCode = Keys.Cancel Then
+        If GridApporti(GridApporti.CurrentCell.RowIndex, 1).Text <> "" And e.KeyCode = Keys.Delete Then
             ApportiSolari_EliminaAggettoDaGriglia()
             e.Handled = True
         End If
