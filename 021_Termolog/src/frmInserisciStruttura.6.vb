@@ -435,7 +435,9 @@ Partial Public Class frmInserisciStruttura
         Me.ctrIntervento.TipoREN = Intervento_ScegliREN()
         ' Also loads the scenarios and sets pScenarioBF, which BonusFiscali_SalvaScenari relies on
         ' later.
-        Me.ctrIntervento.Sostituzione = Intervento_Sostituzione()
+        Dim sostituzione As Archivi.Certificazione.Sostituzione = Intervento_Sostituzione()
+        If sostituzione Is Nothing Then Exit Sub
+        Me.ctrIntervento.Sostituzione = sostituzione
         Me.ctrIntervento.GruppiPresenti = Me.Gruppi
 
         ' Loading runs only after GUID, renovation type, substitution and groups are assigned.
@@ -575,6 +577,7 @@ Partial Public Class frmInserisciStruttura
             ' intervention type. A new scenario is then created.
             Return BonusFiscali_SostituzioneCreaNuova()
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
         End Try
     End Function
