@@ -56,7 +56,7 @@ Partial Public Class frmInserisciStrutturaIG
             CtrColore1.ColoreRiempiemento = ColoreFill
             CtrColore1.Spessore = Spessore
             CtrColore1.Stile = TipoFill
-            CtrColore1.Solido = (TipoFill = HatchStyle.Shingle)
+            CtrColore1.Solido = (TipoFill = 53)
         End If
 
 
@@ -372,6 +372,7 @@ Partial Public Class frmInserisciStrutturaIG
                 ' Each grid row overwrites the 3D point at the same index, so the grid must not
                 ' have more rows than Punti3D. Otherwise the error is swallowed and the remaining
                 ' rows are skipped.
+                Struttura.Grafica.Punti = New List(Of PointF)
                 For iP = 1 To gridPoligono.RowCount
                     Struttura.Grafica.Punti3D(iP - 1).X = gridPoligono(iP, 1).CellValue
                     Struttura.Grafica.Punti3D(iP - 1).Y = gridPoligono(iP, 2).CellValue
@@ -435,8 +436,8 @@ Partial Public Class frmInserisciStrutturaIG
             Struttura.GUIDStrutturaAssociata = xs.ToString.Trim
             Struttura.PercStrutturaAssociata = xp.ToString.Trim
 
-            If Struttura.GUIDStrutturaAssociata.EndsWith("|") Then Struttura.GUIDStrutturaAssociata.Substring(Struttura.GUIDStrutturaAssociata.Length - 2)
-            If Struttura.PercStrutturaAssociata.EndsWith("|") Then Struttura.PercStrutturaAssociata.Substring(Struttura.PercStrutturaAssociata.Length - 2)
+            If Struttura.GUIDStrutturaAssociata.EndsWith("|") Then Struttura.GUIDStrutturaAssociata = Struttura.GUIDStrutturaAssociata.Substring(0, Struttura.GUIDStrutturaAssociata.Length - 1)
+            If Struttura.PercStrutturaAssociata.EndsWith("|") Then Struttura.PercStrutturaAssociata = Struttura.PercStrutturaAssociata.Substring(0, Struttura.PercStrutturaAssociata.Length - 1)
         End If
 
     End Sub
