@@ -544,6 +544,7 @@ Partial Public Class frmInserisciStrutturaIG
         Else
             i_LastRow = i_LastRow + 1
         End If
+        If i_LastRow > Me.GridApporti.RowCount Then Me.GridApporti.RowCount = i_LastRow
 
         Dim x As New Archivi.Edificio.clAggetto
         ' The record is looked up by the node text (its description), not by the Id kept in the

@@ -64,7 +64,7 @@ Partial Public Class frmInserisciStrutturaIG
         p_ListD2DPolyLineF3 = New List(Of Bralerex.XCAD2D.D2D.Entities.D2DPoint)
 
         For p1 = 1 To gridPoligono.RowCount
-            If IsNumeric(gridPoligono(p1, 1).Text) Then
+            If IsNumeric(gridPoligono(p1, 1).Text) AndAlso IsNumeric(gridPoligono(p1, 2).Text) AndAlso IsNumeric(gridPoligono(p1, 3).Text) Then
                 ' A last row that repeats the first vertex within 0.001 is dropped, since Closed
                 ' already joins the ends and a repeated vertex would add a zero-length edge and a
                 ' duplicate label.
@@ -500,12 +500,13 @@ Partial Public Class frmInserisciStrutturaIG
         Dim i As Integer
         For i = 1 To GridApporti.RowCount
             ' A row counts as filled if column 1 or 8 has text. The result is the row before the
-            ' first empty one, and 0 when no empty row is found.
+            ' first empty one, and the last row when no empty row is found.
             If GridApporti(i, 1).Text = "" AndAlso GridApporti(i, 8).Text = "" Then
                 ApportiSolari_LastRow = i - 1
                 Exit Function
             End If
         Next
+        ApportiSolari_LastRow = GridApporti.RowCount
     End Function
 
     Private Sub chkMisuraManuale_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkMisuraManuale.CheckedChanged
