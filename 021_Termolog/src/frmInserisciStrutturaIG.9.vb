@@ -516,7 +516,7 @@ Partial Public Class frmInserisciStrutturaIG
         Me.Label21.Visible = stp
         Me.LinkLabelAngoloPonte.Visible = stp
         Me.cmbAngoloPonte.Visible = stp
-        If txtH1Ponte.Enabled Then txtH1.Focus()
+        If txtH1Ponte.Enabled Then txtH1Ponte.Focus()
         If Not chkAltezzaPonte.Checked Then
             chkPonteSoffitto.Enabled = False
         Else
