@@ -73,11 +73,14 @@ Public Class frmLimitiPersonalizzati
         ' state left by Nuovo with the first set shown read-only.
         cmbListaLimiti.SelectedIndex = 0
 
+        txtNome.Focus()
+
+    End Sub
+
+    Private Sub frmLimitiPersonalizzati_Load(sender As Object, e As EventArgs) Handles Me.Load
         If NuovaSubito = True Then
             butCreaNuovo_Legge90.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
         End If
-        txtNome.Focus()
-
     End Sub
 
     Private Sub Grid_ResizingColumns(ByVal sender As Object, ByVal e As Syncfusion.Windows.Forms.Grid.GridResizingColumnsEventArgs)
@@ -348,7 +351,13 @@ Public Class frmLimitiPersonalizzati
         istanzaLimitiLegge90.collULimite.Clear()
 
         Registra_U_Legge90()
+        Err.Clear()
         istanzaLimitiLegge90.Salva()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, "TERMOLOG")
+            Me.Cursor = Cursors.Default
+            Return ris
+        End If
 
 
         pModificato = False
