@@ -1014,14 +1014,15 @@ Public Class frmLocale
         Dim UI As New UnitàImmobiliare
         UI.Nome = ClGlobal.edificio.UnitàImmobiliari.GetNomeNuovo("")
 
-        Dim frm As New frmNome
-        frm.Text = "Nuova unità immobiliare"
-        frm.Nome = UI.Nome
-        If frm.ShowDialog() = DialogResult.OK Then
-            UI.Nome = frm.Nome
-        Else
-            UI.Nome = ""
-        End If
+        Using frm As New frmNome
+            frm.Text = "Nuova unità immobiliare"
+            frm.Nome = UI.Nome
+            If frm.ShowDialog() = DialogResult.OK Then
+                UI.Nome = frm.Nome
+            Else
+                UI.Nome = ""
+            End If
+        End Using
         ' Cancelling or leaving the name empty creates nothing. A new unit belongs to the first
         ' building.
         If String.IsNullOrEmpty(UI.Nome) Then Exit Sub
@@ -1036,6 +1037,7 @@ Public Class frmLocale
 
     Private Sub DuplicaUIToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DuplicaUIToolStripMenuItem.Click
 
+        Dim dbConnection As SqlCeConnection = Nothing
         Try
             Dim UI As New UnitàImmobiliare
             Dim guidUI As String = CType(cmbUnità.SelectedItem, clElementoComboZona).GUID
@@ -1053,7 +1055,6 @@ Public Class frmLocale
             UI.Nome = nome
             ClGlobal.edificio.UnitàImmobiliari.Add(UI)
 
-            Dim dbConnection As SqlCeConnection = Nothing
             clHelperDBSqlCE.ApriConnessione(dbConnection, Programma.Nome_dbRelazioneCorrente(foldertemp), False)
             Dim zone As New clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
             zone.RetrieveFromDB(dbConnection, clCollezione_ZoneRiscaldate.E_FILTRO.NESSUN_FILTRO, ClGlobal.edificio, guidUI, True, False, False)
@@ -1064,9 +1065,10 @@ Public Class frmLocale
             For Each zona_old In zone
                 duplicaZona(zona_old, UI.GUID, listafatti)
             Next
-            clHelperDBSqlCE.ChiudiDB(dbConnection)
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+        Finally
+            If dbConnection IsNot Nothing Then clHelperDBSqlCE.ChiudiDB(dbConnection)
         End Try
         clDati.AggiornaDati_Comune_Zone_Strutture(ClGlobal.folderTemp, ClGlobal.prog, True)
         RiempiUI()
@@ -1080,14 +1082,15 @@ Public Class frmLocale
         Dim indexZR As Integer = cmbZona.SelectedIndex
         Dim nome As String = ClGlobal.edificio.UnitàImmobiliari.Find(GUIDUI).Nome
 
-        Dim frm As New frmNome
-        frm.Text = "Rinomina unità immobiliare"
-        frm.Nome = nome
-        If frm.ShowDialog() = DialogResult.OK Then
-            nome = frm.Nome
-        Else
-            nome = ""
-        End If
+        Using frm As New frmNome
+            frm.Text = "Rinomina unità immobiliare"
+            frm.Nome = nome
+            If frm.ShowDialog() = DialogResult.OK Then
+                nome = frm.Nome
+            Else
+                nome = ""
+            End If
+        End Using
         If String.IsNullOrEmpty(nome) Then Exit Sub
 
         ' The check includes the unit being renamed, so keeping its name, even with different
@@ -1138,14 +1141,15 @@ Public Class frmLocale
         Dim zona As New clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp)
         zona.readFromDB(Nothing, idZona, True, False)
 
-        Dim frm As New frmNome
-        frm.Text = "Rinomina zona riscaldata"
-        frm.Nome = zona.Descrizione
-        If frm.ShowDialog() = DialogResult.OK Then
-            zona.Descrizione = frm.Nome
-        Else
-            zona.Descrizione = ""
-        End If
+        Using frm As New frmNome
+            frm.Text = "Rinomina zona riscaldata"
+            frm.Nome = zona.Descrizione
+            If frm.ShowDialog() = DialogResult.OK Then
+                zona.Descrizione = frm.Nome
+            Else
+                zona.Descrizione = ""
+            End If
+        End Using
         If String.IsNullOrEmpty(zona.Descrizione) Then Exit Sub
 
         If esisteNomeZona(zona.Descrizione) Then
