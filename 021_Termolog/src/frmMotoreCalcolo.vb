@@ -118,9 +118,11 @@ Public Class frmMotoreCalcolo
             msg += "Il motore di calcolo <b>CENED+2</b> ti obbliga alla scelta di metodi analitici per qualsiasi tipologia di intervento e in caso di impianto termoautomo, per valutare la prestazione e le verifiche di tutte le unità immobiliari dovrai eseguire un calcolo distinto per ciascuna di esse." & HTML_BreakLine
             msg += "Con questo tipo di calcolo inoltre non sarà possibile consultare i dettagli di calcolo relativi a involucro e sottosistemi impiantistici." & HTML_BreakLine
 
-            ' If reading the project fails, On Error skips this test and lblMsg is still set
-            ' below.
-            If ClGlobal.prog.Comune = "Milano" Then
+            ' If reading the project fails, On Error skips the assignment, the flag stays False
+            ' and lblMsg is still set below.
+            Dim isMilano As Boolean = False
+            isMilano = (ClGlobal.prog.Comune = "Milano")
+            If isMilano Then
                 msg += "Per poter produrre tutta la documentazione richiesta dall’ufficio <b>UCRedil</b> è consigliato il calcolo con il motore <b>CENED+2</b>." & HTML_BreakLine
             End If
         End If
