@@ -200,6 +200,7 @@ Public Class frmMotoreOrario_Calcolo
                 Application.DoEvents()
             End If
         End If
+        SalvaStato()
 
     End Sub
 
