@@ -726,9 +726,22 @@ Partial Public Class frmMotoreOrario_PreCalcolo
         If Not CtrMotoreOrario_DatiGenerali1.Registra Then Return False
         If Not RegistraCAM() Then Return False
         ' The input is always saved to ClGlobal.File_MotoreH, replacing any earlier one.
-        MotoreOrario.Salva(ClGlobal.File_MotoreH)
+        If Not SalvaMotoreH() Then Return False
 
         Return True
+    End Function
+
+    ''' <summary>
+    ''' WriteXml skips its own errors, so only a file that cannot be written reaches the Catch.
+    ''' </summary>
+    Private Function SalvaMotoreH() As Boolean
+        Try
+            MotoreOrario.Salva(ClGlobal.File_MotoreH)
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Return False
+        End Try
     End Function
 
     ''' <summary>
@@ -1456,7 +1469,7 @@ Partial Public Class frmMotoreOrario_PreCalcolo
                             [structure].Vx = dispersione.Vx 'modificato 31 10 2018
                             [structure].Vy = dispersione.Vy 'modificato 31 10 2018
                         End If
-                        [structure].Livello = dispersione.Livello
+                        If visibile Then [structure].Livello = dispersione.Livello
 
 
                         ' Shading is only built for entries that produced a structure above.
