@@ -25,12 +25,12 @@ Public Class frmNuovoAccumulo
     Public Property UsatoDaPannelloSolareTermico As Boolean
 
     ''' <summary>
-    ''' Errors in this handler are skipped by On Error Resume Next; each validation failure must
+    ''' Errors in this handler show their message and leave the dialog open; each validation failure must
     ''' show its message and Exit Sub so the dialog stays open.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim i As Integer
-        On Error Resume Next
+        On Error GoTo ErroreOK
         ' This flag is stored before any validation, so it is updated even when the dialog is not
         ' closed with OK.
         Me.UsatoDaPannelloSolareTermico = Me.RadioButton3.Checked
@@ -107,6 +107,9 @@ Public Class frmNuovoAccumulo
         ' Reached only when every check for the chosen type has passed.
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
+        Exit Sub
+ErroreOK:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
 
     End Sub
 
