@@ -19,11 +19,14 @@ Public Class frmOpzioniStampa_Diagnosi
     End Property
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        On Error Resume Next
+        Try
+            Call Me.Salva()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End Try
 
-        Call Me.Salva()
-
-        ' Reached even when saving fails, because Salva swallows its own errors.
+        ' Reached only when saving succeeds; Salva passes its conversion and save errors on.
         Me.DialogResult = DialogResult.OK
         Me.Close()
 
@@ -40,6 +43,7 @@ Public Class frmOpzioniStampa_Diagnosi
 
         Dim oFrm As New frmImpostazioniGenerali(frmImpostazioniGenerali.E_TAB.Stampa)
         oFrm.ShowDialog()
+        oFrm.Dispose()
 
     End Sub
 
@@ -61,8 +65,8 @@ Public Class frmOpzioniStampa_Diagnosi
         pProgettoCorrente.L10_stampa_FattTipo3 = chkFattTipo3.Checked
 
         ' CInt rounds fractional text, halves to even (2.5 gives 2, 3.5 gives 4). Empty or
-        ' non-numeric text raises an error, so that property keeps its previous value and the save
-        ' still runs.
+        ' non-numeric text raises an error, which stops the save and is passed to the caller.
+        On Error GoTo 0
         pProgettoCorrente.L10_stampa_N1 = CInt(txtN1.Text)
         pProgettoCorrente.L10_stampa_N2 = CInt(txtN2.Text)
         pProgettoCorrente.L10_stampa_N3 = CInt(txtN3.Text)
