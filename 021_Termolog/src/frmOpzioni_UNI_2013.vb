@@ -152,7 +152,7 @@ Public Class frmOpzioni_UNI_2013
     End Sub
     Private Sub cmdAnnulla_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAnnulla.Click
         On Error Resume Next
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
     Private Sub cmbAlbedo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAlbedo.SelectedIndexChanged
