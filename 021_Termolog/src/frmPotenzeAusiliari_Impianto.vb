@@ -72,6 +72,8 @@ Public Class frmPotenzeAusiliari_Impianto
         txtEta.Text = Format(varEta, "#,##0.000")
         If IsNumeric(txtV.Text) And IsNumeric(txtH.Text) Then
             PotenzeAusiliari = varIdr / varEta
+        Else
+            PotenzeAusiliari = 0
         End If
         ' A zero efficiency makes the division give Infinity or NaN, so the result falls back to
         ' 0.
@@ -87,6 +89,8 @@ Public Class frmPotenzeAusiliari_Impianto
             ' Flow in m³/s times pressure in mm of water, over 102 and the efficiency. For
             ' example, 2 m³/s at 50 mm with 0.5 gives ≈ 1.96.
             PotenzeAusiliari = CDbl(txtV.Text) * CDbl(txtH.Text) / 102 / varEta
+        Else
+            PotenzeAusiliari = 0
         End If
         If Double.IsInfinity(PotenzeAusiliari) Then PotenzeAusiliari = 0
         If Double.IsNaN(PotenzeAusiliari) Then PotenzeAusiliari = 0
