@@ -121,7 +121,7 @@ Public Class frmPreStampaBACS
     End Sub
 
     Private Sub Registra()
-        On Error Resume Next
+        On Error GoTo 0
 
         '	Tecnico certificatore
         ClGlobal.prog.IDTecnicoCertificatore = LookupCertificatore.ID
@@ -176,7 +176,7 @@ Public Class frmPreStampaBACS
     End Sub
 
     Private Sub Stampa()
-        On Error Resume Next
+        On Error GoTo 0
 
         ' Reperimento nome file temporaneo
         Dim f As String = IO.Path.Combine(ClGlobal.folderTemp, "Stampa_BACS.docx")
@@ -207,12 +207,15 @@ Public Class frmPreStampaBACS
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        On Error Resume Next
-
         ' Saving must come before printing, because Stampa reads from istanzaBACS and not from the
-        ' controls. Errors are ignored, so the dialog closes with OK even if printing fails.
-        Registra()
-        Stampa()
+        ' controls. If saving or printing fails, the error is shown and the dialog stays open.
+        Try
+            Registra()
+            Stampa()
+        Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            Exit Sub
+        End Try
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
