@@ -48,7 +48,8 @@ Public Class frmPrestampaAsseverazione
     ''' The steps run in a fixed order: build the main report, append the built annexes, append the
     ''' extra Word files, save, then reopen with TX Text Control to add page numbers. Page numbering
     ''' comes last so it counts the pages of everything merged. Under On Error Resume Next a failing
-    ''' step is passed over and the next one still runs.
+    ''' step is passed over and the next one still runs, except the final save: if it fails, the
+    ''' print stops and the dialog stays open.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
@@ -224,6 +225,15 @@ Public Class frmPrestampaAsseverazione
             Next
         End If
         GestoreSyncfusion.SalvaFile(MYDOC, Me.nomeFileStampato)
+        MYDOC.Close()
+        ' SalvaFile raises no error, and nomeFileStampato is a name not yet used, so a missing
+        ' file means the save failed.
+        If Not IO.File.Exists(Me.nomeFileStampato) Then
+            statusForm.Close()
+            statusForm.Dispose()
+            MsgBox("Impossibile salvare il documento " & Me.nomeFileStampato, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
 
         Dim TXT As New TXTextControl.TextControl
         ' The control is never shown, so its handle is created explicitly before a file is loaded
@@ -659,19 +669,21 @@ Public Class frmPrestampaAsseverazione
         If sender Is butModificaAnag Then
             If cmbNomeCognome.Text.Trim = "" Then Exit Sub
             If dictAnagrafiche.ContainsKey(cmbNomeCognome.Text) Then
-                helperPersone.ModificaAnagrafica(dictAnagrafiche(cmbNomeCognome.Text).ID)
+                Dim idAnag As Integer = dictAnagrafiche(cmbNomeCognome.Text).ID
+                helperPersone.ModificaAnagrafica(idAnag)
                 Me.inizializzaAutocomplete(True)
                 Dim anag As New clAnagrafica
-                anag.RetrieveFromDbSqlce(dictAnagrafiche(cmbNomeCognome.Text).ID, False)
+                anag.RetrieveFromDbSqlce(idAnag, False)
                 Mostra_DatiStudio(anag)
             End If
         Else
             If cmbCommittente.Text.Trim = "" Then Exit Sub
             If dictAnagrafiche.ContainsKey(cmbCommittente.Text) Then
-                helperPersone.ModificaAnagrafica(dictAnagrafiche(cmbCommittente.Text).ID)
+                Dim idAnag As Integer = dictAnagrafiche(cmbCommittente.Text).ID
+                helperPersone.ModificaAnagrafica(idAnag)
                 Me.inizializzaAutocomplete(True)
                 Dim anag As New clAnagrafica
-                anag.RetrieveFromDbSqlce(dictAnagrafiche(cmbCommittente.Text).ID, False)
+                anag.RetrieveFromDbSqlce(idAnag, False)
                 Mostra_DatiCommittente(anag)
             End If
         End If
@@ -710,9 +722,9 @@ Public Class frmPrestampaAsseverazione
             statusForm.Avanza(1)
             Application.DoEvents()
 
-            If IO.File.Exists(p_folderTemp & "\PavimentoSuTerreno_*" & GestoreTxtControl.puntoESTENSIONE_DOC) Then
-                IO.File.Delete(p_folderTemp & "\PavimentoSuTerreno_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
-            End If
+            For Each f As String In IO.Directory.GetFiles(p_folderTemp, "PavimentoSuTerreno_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+                IO.File.Delete(f)
+            Next
 
             ' gb_Strutture is 1-based, running from 1 to gb_numStrutture.
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
@@ -787,9 +799,9 @@ Public Class frmPrestampaAsseverazione
 
             ' stampo le precalcolate
             ' cancello le precalcolate nella cartella
-            If IO.File.Exists(p_folderTemp & "\Precalcolata_*" & GestoreTxtControl.puntoESTENSIONE_DOC) Then
-                IO.File.Delete(p_folderTemp & "\Precalcolata_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
-            End If
+            For Each f As String In IO.Directory.GetFiles(p_folderTemp, "Precalcolata_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+                IO.File.Delete(f)
+            Next
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
                 If p_prog.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA Then
@@ -808,9 +820,9 @@ Public Class frmPrestampaAsseverazione
             Next
 
             'ora le normali
-            If IO.File.Exists(p_folderTemp & "\Struttura_*" & GestoreTxtControl.puntoESTENSIONE_DOC) Then
-                IO.File.Delete(p_folderTemp & "\Struttura_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
-            End If
+            For Each f As String In IO.Directory.GetFiles(p_folderTemp, "Struttura_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+                IO.File.Delete(f)
+            Next
 
             ' If none of stratigraphy, hygrothermal check or inertia is enabled, stratigraphy is
             ' switched on so each opaque annex has some content. This changes the project setting
@@ -858,9 +870,9 @@ Public Class frmPrestampaAsseverazione
             statusForm.Avanza(1)
             Application.DoEvents()
 
-            If IO.File.Exists(p_folderTemp & "\Serramento_*" & GestoreTxtControl.puntoESTENSIONE_DOC) Then
-                IO.File.Delete(p_folderTemp & "\Serramento_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
-            End If
+            For Each f As String In IO.Directory.GetFiles(p_folderTemp, "Serramento_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+                IO.File.Delete(f)
+            Next
 
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture
@@ -894,9 +906,9 @@ Public Class frmPrestampaAsseverazione
             statusForm.Avanza(1)
             Application.DoEvents()
 
-            If IO.File.Exists(p_folderTemp & "\PonteTermico_*" & GestoreTxtControl.puntoESTENSIONE_DOC) Then
-                IO.File.Delete(p_folderTemp & "\PonteTermico_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
-            End If
+            For Each f As String In IO.Directory.GetFiles(p_folderTemp, "PonteTermico_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+                IO.File.Delete(f)
+            Next
 
 
             For i = 1 To p_prog.IstanzaProprieta.gb_numStrutture

@@ -119,7 +119,9 @@ Public Class OpacaPerStampa
             InterruzionePagina(txText)
         End If
 
-        File.Delete(folderTemp & "\Struttura_*" & puntoESTENSIONE_DOC)
+        For Each f As String In Directory.GetFiles(folderTemp, "Struttura_*" & puntoESTENSIONE_DOC)
+            File.Delete(f)
+        Next
 
         ' When none of the three opaque options is set, stratigraphy is switched on so that every
         ' structure still produces a sheet.

@@ -49,7 +49,9 @@ Public Class PavimentoPerStampa
         If conta > 0 Then GestoreTxtControl.InterruzionePagina(txText)
 
         'cancella tutti i file residui
-        File.Delete(folderTemp & "\PavimentoSuTerreno_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+        For Each f As String In Directory.GetFiles(folderTemp, "PavimentoSuTerreno_*" & GestoreTxtControl.puntoESTENSIONE_DOC)
+            File.Delete(f)
+        Next
 
         For i As Integer = 1 To progettoCorrente.IstanzaProprieta.gb_numStrutture
             If progettoCorrente.IstanzaProprieta.gb_Strutture(i).Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRU_VS_TERRENO Then
