@@ -73,6 +73,7 @@ Public Class frmPrestampaSopralluoghi
             Dim clStampa As New clStampaSopralluogo
             clStampa.StampaSopralluogo(sopralluogo, UI, fileOutput)
             clStampa = Nothing
+            If Not IO.File.Exists(fileOutput) Then Return Nothing
         Else
 
             Using d As New frmStatus
@@ -117,6 +118,7 @@ Public Class frmPrestampaSopralluoghi
                 Strumenti.GestoreSyncfusion.AccodaFile(word, ListaCharm, Nothing)
                 Strumenti.GestoreSyncfusion.SalvaFile(word, fileOutput)
                 word.Close()
+                If Not IO.File.Exists(fileOutput) Then Return Nothing
                 ' Per-inspection files are deleted only after the merged file has been saved.
                 For Each charmfile As String In ListaCharm
                     IO.File.Delete(charmfile)
@@ -151,10 +153,10 @@ Public Class frmPrestampaSopralluoghi
         ButtonX5.Image = Archivi.My.Resources.Resources.check4
         ButtonX6.Image = Archivi.My.Resources.Resources.esporta_24
     End Sub
-    Private Sub btnComprimiTutto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX2.Click
+    Private Sub btnComprimiTutto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
         TreeDoc.CollapseAll()
     End Sub
-    Private Sub btnEspandiSoloSelezione_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX3.Click
+    Private Sub btnEspandiSoloSelezione_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX2.Click
         If TreeDoc.SelectedNode Is Nothing Then Exit Sub
         If Not TreeDoc.SelectedNode.Expanded Then
             TreeDoc.SelectedNode.Expand()
@@ -164,16 +166,16 @@ Public Class frmPrestampaSopralluoghi
             TreeDoc.SelectedNode.EnsureVisible()
         End If
     End Sub
-    Private Sub btnEspandiTutto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
+    Private Sub btnEspandiTutto_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX3.Click
         TreeDoc.ExpandAll()
     End Sub
     ''' <summary>
-    ''' Only the first building's subtree is walked, three levels deep. Only nodes with a visible
+    ''' Every building's subtree is walked, three levels deep. Only nodes with a visible
     ''' checkbox are checked.
     ''' </summary>
     Private Sub btnSel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX4.Click
-        If TreeDoc.Nodes.Count > 0 Then
-            For Each await As DevComponents.AdvTree.Node In TreeDoc.Nodes(0).Nodes
+        For Each nodoEd As DevComponents.AdvTree.Node In TreeDoc.Nodes
+            For Each await As DevComponents.AdvTree.Node In nodoEd.Nodes
                 If await.CheckBoxVisible Then await.Checked = True
                 If await.Nodes.Count > 0 Then
                     For Each per As DevComponents.AdvTree.Node In await.Nodes
@@ -186,7 +188,7 @@ Public Class frmPrestampaSopralluoghi
                     Next
                 End If
             Next
-        End If
+        Next
     End Sub
     Private Sub btnDesel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX5.Click
         For Each Nodo As DevComponents.AdvTree.Node In TreeDoc.CheckedNodes
