@@ -52,6 +52,7 @@ Public Class frmQualeZonaNON
 
         ' Se ha creato una nuova zona, saranno cambiati i dati
         idZona = CtrZONENON1.idZona
+        If cmbZoneNon.SelectedIndex = 0 Then GUIDZona = CtrZONENON1.GUID
 
         ' Prendiamo i colori correntemente selezionati
         Colore = CtrColore1.ColoreBordo
@@ -178,6 +179,7 @@ Public Class frmQualeZonaNON
 
 
         cmb.DisplayMember = "Text"
+        cmb.EndUpdate()
 
         Dim UltimaZona As String = ""
         Dim fileultimazona As String = IO.Path.Combine(ClGlobal.folderTemp, "ultimazona.txt")
