@@ -51,8 +51,8 @@ Public Class frmSACE_AQE
         ' Falls back to the first unit when no GUID matched. With no units the error is swallowed.
         If (cmbUI.SelectedIndex = -1) Then cmbUI.SelectedIndex = 0
 
-        ' Here GUID is the constructor parameter, which shadows the field.
-        istanzaDatiInput = New clXMLSACEDatiInput_ER_2015(TERMOLOG.Archivi.ClGlobal.folderTemp, GUID)
+        ' Here GUID is the constructor parameter, which shadows the field. The field holds the unit actually selected.
+        istanzaDatiInput = New clXMLSACEDatiInput_ER_2015(TERMOLOG.Archivi.ClGlobal.folderTemp, If(Me.GUID = "", GUID, Me.GUID))
         istanzaDatiInput.CaricaDaXML()
         Mostra_istanzaSACE_2015()
 
@@ -150,13 +150,19 @@ Public Class frmSACE_AQE
         ' The sub-type applies only to the survey-based method (index 1).
         Label7.Enabled = cmbMetodologia.SelectedIndex = 1
         cmbSottoTipoMetodologiaCalcolo.Enabled = Label7.Enabled
+        pModificato = True
 
     End Sub
 
     Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
         Salva_istanzaSACE_2015()
 
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        If pModificato Then
+            If Not salta Then Exit Sub
+            Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Else
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        End If
         Me.Close()
     End Sub
 
@@ -203,14 +209,21 @@ Public Class frmSACE_AQE
         istanzaDatiInput.DescrizioneImpianti = txtImpianti.Text
         istanzaDatiInput.DescrizioneInvolucro = txtInvolucro.Text
         istanzaDatiInput.DescrizioneNZEB = txtNZEB.Text
+        Err.Clear()
         istanzaDatiInput.SalvaXML()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, "TERMOLOG")
+            pModificato = True
+            Exit Sub
+        End If
 
         pModificato = False
     End Sub
     Private Sub Mostra_istanzaSACE_2015()
         On Error Resume Next
 
-        If istanzaDatiInput.IDTipoMetodologiaCalcolo = 3 Then
+        ' Project (1) and standardized (3) calculation share the first entry, as in Output_TipoMetodologiaCalcolo.
+        If istanzaDatiInput.IDTipoMetodologiaCalcolo = 1 OrElse istanzaDatiInput.IDTipoMetodologiaCalcolo = 3 Then
             cmbMetodologia.SelectedIndex = 0
         Else
             cmbMetodologia.SelectedIndex = 1

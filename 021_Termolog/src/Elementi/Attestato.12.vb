@@ -1173,8 +1173,8 @@ Partial Public Class Attestato
         End If
 
         If Archivi.ClGlobal.prog.IsEmiliaRomagna Then
-            ' Methodology 3 becomes 0 and every other value becomes 1.
-            If istanzaDatiInput_ER_SACE_2015.IDTipoMetodologiaCalcolo = 3 Then
+            ' Methodology 1 or 3 becomes 0 and every other value becomes 1.
+            If istanzaDatiInput_ER_SACE_2015.IDTipoMetodologiaCalcolo = 1 OrElse istanzaDatiInput_ER_SACE_2015.IDTipoMetodologiaCalcolo = 3 Then
                 daRisultatiAIstanzaAPEHtml.paginaExtra.IDTipoMetodologiaCalcolo = 0
             Else
                 daRisultatiAIstanzaAPEHtml.paginaExtra.IDTipoMetodologiaCalcolo = 1
