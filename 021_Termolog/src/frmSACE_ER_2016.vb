@@ -114,10 +114,9 @@ Public Class frmSACE_ER_2016
             istanzaSACE_2016 = New SACECertificato2016(ClGlobal.edificio, guidSelezionato, ClGlobal.folderTemp, ClGlobal.prog, False)
         End If
 
-        ' Only the first entry, or any entry in batch mode, reloads the saved XML and refreshes
-        ' the fields. Other selections create the new instance but leave the fields and grid
-        ' showing what was there before.
-        If cmbUI.SelectedIndex < 1 OrElse salta Then
+        ' Any selected entry, in normal or batch mode, reloads the saved XML and refreshes the
+        ' fields and the grid for the new instance.
+        If cmbUI.SelectedIndex >= 0 OrElse salta Then
             istanzaSACE_2016.CaricaDaXML()
             Mostra_istanzaSACE_2016()
         End If
@@ -963,7 +962,7 @@ Public Class frmSACE_ER_2016
 
     ''' <summary>
     ''' Compares each entry's GUID. With no match the selection is unchanged. A match raises the
-    ''' cmbUI handler, which builds the instance and, in batch mode, loads it.
+    ''' cmbUI handler, which builds the instance and loads it.
     ''' </summary>
     Public Sub preselezionaUI(ByVal Guid As String)
         Dim i As Integer
@@ -1014,7 +1013,7 @@ Public Class frmSACE_ER_2016
         If Me.cmbTipologiaEdilizia.SelectedIndex = -1 Then Me.cmbTipologiaEdilizia.SelectedIndex = 0
         If Me.cmbSistemaDistribuzione.SelectedIndex = -1 Then Me.cmbSistemaDistribuzione.SelectedIndex = 0
 
-        For j As Integer = 0 To Me.gridStrutture.RowCount
+        For j As Integer = 1 To Me.gridStrutture.RowCount
             Me.gridStrutture.Item(j, 2).Text = "Altro"
         Next
     End Sub
