@@ -602,7 +602,7 @@ Partial Public Class frmSI_CopiaElementi
 
         ' Visibilita' della label info.
         ' -----------------------------
-        lblInfo.Visible = True
+        lblInfo.Visible = RadioButton1.Checked
 
     End Sub
 
@@ -679,7 +679,7 @@ Partial Public Class frmSI_CopiaElementi
 
         ' Visibilita' della label info.
         ' -----------------------------
-        lblInfoC.Visible = True
+        lblInfoC.Visible = Not RadioButton1.Checked
 
     End Sub
 
