@@ -69,7 +69,7 @@ Public Class frmSI_Opzioni
                 If .GUIDUI_ZR <> gui_ui Then Continue For
                 zona = New Archivi.Edificio.clZonaRiscaldata_11300(pProgettoCorrente, pFolderTemp)
                 zona.readFromDB(Nothing, .id, False, False)
-                If zona.boolSI_H_ConPriorita Then
+                If (pSingoloServizio = clDati.E_SINGOLO_SERVIZIO.C AndAlso zona.boolSI_C_ConPriorita) OrElse (pSingoloServizio <> clDati.E_SINGOLO_SERVIZIO.C AndAlso zona.boolSI_H_ConPriorita) Then
                     cmbZona.Items.Add(String.Format("[{0}] {1}", "PRIORITÀ", zona.Descrizione))
                 Else
                     cmbZona.Items.Add(String.Format("[{0}] {1}", "PARALLELO", zona.Descrizione))
@@ -101,7 +101,7 @@ Public Class frmSI_Opzioni
 
     Private Sub cmbFunzionamento_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbFunzionamento.SelectedIndexChanged
         On Error Resume Next
-        pModificato = True
+        If Not pStoCaricando Then pModificato = True
         ' Index 1 is priority mode, the only mode in which row order is saved as a ranking.
         btnPrima.Enabled = cmbFunzionamento.SelectedIndex = 1
         btnDopo.Enabled = cmbFunzionamento.SelectedIndex = 1
@@ -146,9 +146,9 @@ Public Class frmSI_Opzioni
             cmbUI.Items.Add(pEdificio.UnitàImmobiliari(i).Nome)
         Next
         cmbUI.EndUpdate()
-        ' Runs the whole load chain: units, then zones, then the grid. With no units this throws
-        ' ArgumentOutOfRangeException, because the constructor has no error trap.
-        cmbUI.SelectedIndex = 0
+        ' Runs the whole load chain: units, then zones, then the grid. With no units nothing is
+        ' selected.
+        If cmbUI.Items.Count > 0 Then cmbUI.SelectedIndex = 0
     End Sub
 
     Private Sub SI_UpRiga()
@@ -394,6 +394,8 @@ Public Class frmSI_Opzioni
 
         zona = New Archivi.Edificio.clZonaRiscaldata_11300(pProgettoCorrente, pFolderTemp)
         zona.readFromDB(Nothing, pElencoIDZone(pOldIdZona), False, False)
+        ' readFromDB reports nothing; a zone that was not read keeps no Id and must not be written.
+        If zona.Id <> pElencoIDZone(pOldIdZona) Then Return False
 
         Select Case pSingoloServizio
             Case clDati.E_SINGOLO_SERVIZIO.H
@@ -434,11 +436,11 @@ Public Class frmSI_Opzioni
         Next
         zona.Salva_Ramificazioni_2013()
 
-        zona.writeOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(pFolderTemp))
+        If Not zona.writeOnDB(Nothing, Programma.Nome_dbRelazioneCorrente(pFolderTemp)) Then Return False
         cmbZona.SelectedText = zona.Descrizione & ""
         ' Keeps cmbZona_SelectedIndexChanged from running while the item text is replaced.
         cmbZona.Tag = "A"
-        If zona.boolSI_H_ConPriorita Then
+        If (pSingoloServizio = clDati.E_SINGOLO_SERVIZIO.C AndAlso zona.boolSI_C_ConPriorita) OrElse (pSingoloServizio <> clDati.E_SINGOLO_SERVIZIO.C AndAlso zona.boolSI_H_ConPriorita) Then
             cmbZona.Items(pOldIdZona) = String.Format("[{0}] {1}", "PRIORITÀ", zona.Descrizione)
         Else
             cmbZona.Items(pOldIdZona) = String.Format("[{0}] {1}", "PARALLELO", zona.Descrizione)
