@@ -14,7 +14,9 @@ Public Class frmSalvaCome
         ' Any folder typed in the box is dropped, and the extension always follows the checked
         ' option. Example: "Casa_APE.txt" with the certificate option checked gives
         ' "Casa_APE.CerX".
+        Err.Clear()
         nomeProgettoDaSalvare = Path.GetFileNameWithoutExtension(txtNomeProgettoDaSalvare.Text) & NuovaEstensione()
+        If Err.Number <> 0 Then Exit Sub
 
         If Not nomeProgettoDaSalvare.Contains("\") Then
             nomeProgettoDaSalvare = Path.Combine(FolderProgettoAttuale, nomeProgettoDaSalvare)
