@@ -82,9 +82,9 @@ Public Class frmSetupTerreno
 
     Private Sub ListView2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ListViewLambda.Click
         Dim IDX As Double
-        ' Text to Double and back uses the current culture. The box then shows the table value
-        ' with the local separator.
-        IDX = ListViewLambda.FocusedItem.SubItems(2).Text
+        ' The table text uses a comma separator. Double back to text uses the current culture,
+        ' so the box shows the table value with the local separator.
+        IDX = Double.Parse(ListViewLambda.FocusedItem.SubItems(2).Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
         txtLambda_Terreno.Text = IDX
         txtLambda_Terreno.Focus()
     End Sub

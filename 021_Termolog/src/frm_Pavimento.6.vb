@@ -174,7 +174,7 @@ Partial Friend Class frm_Pavimento
 		Dim t As Double
 		' Column 2 holds the conductivity; reading it as Double and writing it back gives the text
 		' box a plain number.
-		t = CDbl(ListViewLambda.FocusedItem.SubItems(2).Text)
+		t = Double.Parse(ListViewLambda.FocusedItem.SubItems(2).Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
 		txtLambda_Terreno.Text = CStr(t)
 
         ' Setting the text fires txtLambda_Terreno_TextChanged, which stores the value and

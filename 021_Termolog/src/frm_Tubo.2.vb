@@ -127,9 +127,9 @@ Partial Public Class frm_Tubo
 
     Private Sub ListView2_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ListView_Suggerisci.Click
         Dim sLambdaG As Double
-        ' The third column holds the suggested conductivity. Both this conversion and the
-        ' assignment back to the text box use the current culture.
-        sLambdaG = CType(ListView_Suggerisci.FocusedItem.SubItems(2).Text, Double)
+        ' The third column holds the suggested conductivity with a comma separator. The
+        ' assignment back to the text box uses the current culture.
+        sLambdaG = Double.Parse(ListView_Suggerisci.FocusedItem.SubItems(2).Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
         txtLambdaG.Text = sLambdaG
         ListView_Suggerisci.Visible = False
 
