@@ -95,9 +95,9 @@ Public Class frmSopralluoghi
         End If
     End Sub
     Private Sub frmSopralluoghi_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Every close, including Cancel and the Close after OK, copies the fields into Sopralluogo
+        ' Only a close with an OK result copies the fields into Sopralluogo
         ' and creates one if it is Nothing.
-        Registra()
+        If Me.DialogResult = System.Windows.Forms.DialogResult.OK Then Registra()
     End Sub
 
     Private Sub frmSopralluoghi_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -107,6 +107,7 @@ Public Class frmSopralluoghi
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Registra()
+        If txtDescrizione.Text = "" Then Exit Sub
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
