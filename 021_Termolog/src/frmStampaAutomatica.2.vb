@@ -108,7 +108,7 @@ Partial Public Class FrmStampaAutomatica
             If nr_allegati > 0 Then
                 Dim NomeFile As String = IO.Path.Combine(Strumenti.Programma.Folder_Templates, "Copertina_allegati.doc")
                 If IO.File.Exists(NomeFile) Then
-                    Strumenti.GestoreTxtControl.AccodaFile(txText, NomeFile)
+                    Strumenti.GestoreSyncfusion.AccodaFile(WordDocument, NomeFile)
                 End If
                 Archivi.clDati.AggiornaStruttureUtilizzate_ProprietaProgetto_QualiAllegatiStampare(p_folderTemp, p_prog)
             End If
@@ -496,6 +496,7 @@ Partial Public Class FrmStampaAutomatica
                     Strumenti.GestoreTxtControl.SalvaFile(txText, IO.Path.Combine(p_folderTemp, p_ed.UnitàImmobiliari(Iui).GUID & "_relazione.doc"))
                     ListadiFile_Relazione.Add(IO.Path.Combine(p_folderTemp, p_ed.UnitàImmobiliari(Iui).GUID & "_relazione.doc"))
                 Next
+                Dim primaFine As Boolean = True
 
                 For index As Int32 = 0 To list1volta_Templatefine.Count - 1
                     If ListaDiCheckbox IsNot Nothing Then
@@ -503,8 +504,9 @@ Partial Public Class FrmStampaAutomatica
                             Continue For
                         End If
                     End If
-                    If index = 0 Then
-                        Strumenti.GestoreTxtControl.CaricaFile(txText, list1volta_Templatefine(0), IIf(list1volta_Templatefine.Count > 1, True, False))
+                    If primaFine Then
+                        primaFine = False
+                        Strumenti.GestoreTxtControl.CaricaFile(txText, list1volta_Templatefine(index), IIf(list1volta_Templatefine.Count > 1, True, False))
                     Else
                         Dim myfile As String = list1volta_Templatefine(index)
                         Strumenti.GestoreTxtControl.AccodaFile(txText, myfile)
