@@ -423,6 +423,7 @@ Partial Public Class frmStampaCAM
         intConta = 0
         For Each STrTmp As String In ListBoxAllegatiAggiuntivi.Items
             writer.WriteElementString("Allegato" & intConta, STrTmp)
+            listaAllegatiAgg.Add(STrTmp)
             intConta += 1
         Next
 
