@@ -142,6 +142,7 @@ Partial Public Class frmStampaCAM
 
             If txtRead.Name = titolo Then
                 Dim testo As String = txtRead.ReadElementString(titolo)
+                reader.Close()
 
                 Return sostituisciTAG(testo)
             End If
@@ -152,6 +153,7 @@ Partial Public Class frmStampaCAM
 
         End While
 
+        reader.Close()
         Return String.Empty
 
     End Function
@@ -382,7 +384,9 @@ Partial Public Class frmStampaCAM
         ' Image.FromFile keeps the file open for as long as the image is in use.
         Dim imgTimbro As System.Drawing.Image = System.Drawing.Image.FromFile(path)
 
+        Dim imgPrecedente As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = imgTimbro
+        If imgPrecedente IsNot Nothing Then imgPrecedente.Dispose()
 
         PictureBox1.Update()
 
@@ -434,7 +438,9 @@ Partial Public Class frmStampaCAM
 
     Private Sub CancellaTimbro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancellaTimbro.Click
         txtPercorsoTimbro.Text = ""
+        Dim imgPrecedente As System.Drawing.Image = PictureBox1.Image
         PictureBox1.Image = Nothing
+        If imgPrecedente IsNot Nothing Then imgPrecedente.Dispose()
     End Sub
 
     Private Sub PanelSeparatore_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelSeparatore.Paint, PanelSeparatore2.Paint
