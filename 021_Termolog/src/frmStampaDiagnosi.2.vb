@@ -95,8 +95,10 @@ Partial Public Class frmStampaDiagnosi
                 chkAllSolare.Checked = False
             End If
             Me.chiestoAggiuntaScatti3d = False
-        Catch
-
+        Catch ex As Exception
+            ' The callers run under On Error Resume Next and would not see a rethrow, so the form
+            ' says why it opens incomplete.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
         End Try
 
     End Sub
