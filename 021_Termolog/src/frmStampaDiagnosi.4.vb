@@ -101,7 +101,7 @@ Partial Public Class frmStampaDiagnosi
                 End If
 
 
-            Case 4
+            Case 3
 
 
                 Dim tagfoto As String = CType(ListBoxAllegatiAggiuntivi.SelectedItem, listboxCustomItem).Tag1
@@ -173,9 +173,9 @@ Partial Public Class frmStampaDiagnosi
         ' then stays.
         If immagine <> "" Then
 
-            ' The file of the current cover is deleted from disk before the new one is taken,
-            ' whatever folder it lies in.
-            If IO.File.Exists(nomeImmagineDiagnosi) Then
+            ' The temp copy of the current cover is deleted from disk before the new one is taken;
+            ' a file in any other folder is left where it is.
+            If IO.File.Exists(nomeImmagineDiagnosi) AndAlso nomeImmagineDiagnosi.Equals(IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(nomeImmagineDiagnosi))) Then
                 IO.File.Delete(nomeImmagineDiagnosi)
             End If
 
@@ -448,7 +448,8 @@ Partial Public Class frmStampaDiagnosi
 
     ''' <summary>
     ''' Copies the cover and all captioned photos into ClGlobal.folderTemp under their own file
-    ''' names, overwriting any file already there. The three dictionaries are then rekeyed to the
+    ''' names, or a numbered name when that name is already taken in the same section,
+    ''' overwriting any file already there. The three dictionaries are then rekeyed to the
     ''' copied paths with their captions carried over. An entry already at its temp path is kept
     ''' without copying; an entry whose source file no longer exists is dropped.
     ''' </summary>
@@ -488,6 +489,7 @@ Partial Public Class frmStampaDiagnosi
         For Each kvp As KeyValuePair(Of String, String) In Me.dictLocalizzazione
 
             nuovoNomeFile = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(kvp.Key))
+            nuovoNomeFile = nomeLiberoInTemp(nuovoNomeFile, dictLocalizzazione_temp)
 
             If Not kvp.Key.Equals(nuovoNomeFile) Then
 
@@ -511,6 +513,7 @@ Partial Public Class frmStampaDiagnosi
         For Each kvp As KeyValuePair(Of String, String) In Me.dictRilievoFotoInv
 
             nuovoNomeFile = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(kvp.Key))
+            nuovoNomeFile = nomeLiberoInTemp(nuovoNomeFile, dictRilievoFotoInv_temp)
 
             If Not kvp.Key.Equals(nuovoNomeFile) Then
 
@@ -531,6 +534,7 @@ Partial Public Class frmStampaDiagnosi
         For Each kvp As KeyValuePair(Of String, String) In Me.dictRilievoFotoImp
 
             nuovoNomeFile = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(kvp.Key))
+            nuovoNomeFile = nomeLiberoInTemp(nuovoNomeFile, dictRilievoFotoImp_temp)
             If Not kvp.Key.Equals(nuovoNomeFile) Then
 
 
@@ -557,6 +561,17 @@ Partial Public Class frmStampaDiagnosi
 
 
     End Sub
+
+
+    Friend Shared Function nomeLiberoInTemp(ByVal nome As String, ByVal usati As Dictionary(Of String, String)) As String
+        Dim candidato As String = nome
+        Dim n As Integer = 1
+        Do While usati.ContainsKey(candidato) OrElse (n > 1 AndAlso IO.File.Exists(candidato))
+            candidato = IO.Path.Combine(IO.Path.GetDirectoryName(nome), IO.Path.GetFileNameWithoutExtension(nome) & "_" & n & IO.Path.GetExtension(nome))
+            n += 1
+        Loop
+        Return candidato
+    End Function
 
 
     Private Sub Wizard1_WizardPageChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wizard1.WizardPageChanged
@@ -628,6 +643,7 @@ Partial Public Class frmStampaDiagnosi
 
                 If Not dictRilievoFotoInv.ContainsKey(imagePath) Then
 
+                    desc = ""
                     If System.IO.File.Exists(imagePath + ".txt") Then
                         desc = System.IO.File.ReadAllText(imagePath + ".txt")
                     End If

@@ -165,7 +165,7 @@ Partial Public Class frmStampaProgettoDinamico
                     ToolTip1.SetToolTip(ListBoxRilievoImpianto, nomeImmagine)
                 End If
 
-            Case 4
+            Case 3
 
                 Dim nomeFile = DirectCast(ListBoxAllegatiAggiuntivi.SelectedItem, listboxCustomItem).Tag1
                 ToolTip1.SetToolTip(ListBoxAllegatiAggiuntivi, nomeFile)
@@ -222,7 +222,8 @@ Partial Public Class frmStampaProgettoDinamico
         If nomeImg = "" Then
             Exit Sub
         End If
-        If IO.File.Exists(nomeImmagineDiagnosi) Then
+        ' Only the temp copy of the current cover is deleted; a file in any other folder is the user's own.
+        If IO.File.Exists(nomeImmagineDiagnosi) AndAlso nomeImmagineDiagnosi.Equals(IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(nomeImmagineDiagnosi))) Then
             IO.File.Delete(nomeImmagineDiagnosi)
         End If
         nomeImmagineDiagnosi = nomeImg
@@ -387,8 +388,8 @@ Partial Public Class frmStampaProgettoDinamico
         End Select
     End Function
     ''' <summary>
-    ''' Each image, the cover included, is copied into ClGlobal.folderTemp under its own file name,
-    ''' overwriting any file already there. For example, C:\Foto\a.jpg becomes folderTemp\a.jpg. The
+    ''' Each image, the cover included, is copied into ClGlobal.folderTemp under its own file name
+    ''' (numbered when another photo of the same section took it), overwriting any file already there. For example, C:\Foto\a.jpg becomes folderTemp\a.jpg. The
     ''' dictionaries are then rebuilt with the temp paths as keys and the same captions.
     ''' </summary>
     Private Sub salvaImmaginiInTemp()
@@ -415,6 +416,7 @@ Partial Public Class frmStampaProgettoDinamico
 
         For Each kvp In dictLocalizzazione
             nuovoNomeImmagine = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(kvp.Key))
+            nuovoNomeImmagine = frmStampaDiagnosi.nomeLiberoInTemp(nuovoNomeImmagine, dictLocalizzazioneTemp)
             If Not kvp.Key.Equals(nuovoNomeImmagine) Then
                 If IO.File.Exists(kvp.Key) Then
                     IO.File.Copy(kvp.Key, nuovoNomeImmagine, True)
@@ -428,6 +430,7 @@ Partial Public Class frmStampaProgettoDinamico
 
         For Each kvp In dictRilievoFotoInv
             nuovoNomeImmagine = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(kvp.Key))
+            nuovoNomeImmagine = frmStampaDiagnosi.nomeLiberoInTemp(nuovoNomeImmagine, dictRilievoFotoInvTemp)
             If Not kvp.Key.Equals(nuovoNomeImmagine) Then
                 If IO.File.Exists(kvp.Key) Then
                     IO.File.Copy(kvp.Key, nuovoNomeImmagine, True)
@@ -440,6 +443,7 @@ Partial Public Class frmStampaProgettoDinamico
 
         For Each kvp In dictRilievoFotoImp
             nuovoNomeImmagine = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(kvp.Key))
+            nuovoNomeImmagine = frmStampaDiagnosi.nomeLiberoInTemp(nuovoNomeImmagine, dictRilievoFotoImpTemp)
             If Not kvp.Key.Equals(nuovoNomeImmagine) Then
                 If IO.File.Exists(kvp.Key) Then
                     IO.File.Copy(kvp.Key, nuovoNomeImmagine, True)
