@@ -225,13 +225,14 @@ Public Class frmStampaFirma
 
     Private Sub butModificaAnag_Click(sender As Object, e As EventArgs) Handles butModificaAnag.Click
         If dictAnagrafiche.ContainsKey(cmbNomeCognome.Text) Then
-            Anagrafiche.helperPersone.ModificaAnagrafica(dictAnagrafiche(cmbNomeCognome.Text).ID)
-            ' Rebuilds the lists so changes made in the editor appear; the lookup below uses the
-            ' rebuilt dictionary.
+            Dim anagModifica As clAnagrafica = dictAnagrafiche(cmbNomeCognome.Text)
+            Anagrafiche.helperPersone.ModificaAnagrafica(anagModifica.ID)
+            ' Rebuilds the lists so changes made in the editor appear; the contact is reloaded
+            ' below by the ID taken before editing.
             inizializzaAutocomplete()
 
             Dim anagrafica As New clAnagrafica
-            anagrafica.RetrieveFromDbSqlce(dictAnagrafiche(cmbNomeCognome.Text).ID, False)
+            anagrafica.RetrieveFromDbSqlce(anagModifica.ID, False)
 
             If (anagrafica.Impresa = True) Then
                 cmbNomeCognome.Text = anagrafica.RagioneSociale
