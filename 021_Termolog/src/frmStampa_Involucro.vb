@@ -60,7 +60,7 @@ Public Class frmStampa_Involucro
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        On Error Resume Next
+        On Error GoTo ErroreStampa
 
         Dim bool_ALMENO_UNO As Boolean = False
         ' Only a box that is both enabled and checked counts. The first one found ends the scan.
@@ -107,7 +107,7 @@ Public Class frmStampa_Involucro
         If chkTrasmissione_ZR_2013.Checked Then
             XLSItem.boolStampa_TRASMISSIONE_ZR = True
         End If
-        If chkUmDeum_ZR_2013.Checked Then
+        If chkUmDeum_ZR_2013.Checked AndAlso chkUmDeum_ZR_2013.Enabled Then
             XLSItem.boolStampa_UM_DEUM_ZR = True
         End If
         If chkCapacitaTermica_ZR_2013.Checked Then
@@ -179,6 +179,10 @@ Public Class frmStampa_Involucro
         XLSItem.Stampa()
 
         XLSItem = Nothing
+        Exit Sub
+
+ErroreStampa:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "TERMOLOG")
 
     End Sub
 
@@ -252,6 +256,7 @@ Public Class frmStampa_Involucro
         ' closed.
         Dim frmItem As New frmImpostazioniGenerali(frmImpostazioniGenerali.E_TAB.Stampa)
         frmItem.ShowDialog()
+        frmItem.Dispose()
         frmItem = Nothing
 
     End Sub
