@@ -93,12 +93,12 @@ Public Class frmStampa_SelezioneStrutture
         End If
 
     End Sub
-    Private Sub btnComprimiTutto_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
+    Private Sub btnComprimiTutto_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
         AdvTree1.CollapseAll()
 
     End Sub
 
-    Private Sub btnEspandiSoloSelezione_Click(sender As Object, e As EventArgs) Handles ButtonX3.Click
+    Private Sub btnEspandiSoloSelezione_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
         If AdvTree1.SelectedNode Is Nothing Then Exit Sub
         ' The same button expands a collapsed node and collapses an expanded one.
         If Not AdvTree1.SelectedNode.Expanded Then
@@ -110,7 +110,7 @@ Public Class frmStampa_SelezioneStrutture
         End If
 
     End Sub
-    Private Sub btnEspandiTutto_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
+    Private Sub btnEspandiTutto_Click(sender As Object, e As EventArgs) Handles ButtonX3.Click
         AdvTree1.ExpandAll()
 
     End Sub
@@ -236,16 +236,17 @@ Public Class frmStampa_SelezioneStrutture
         Dim valore As Integer
 
 
-        For i = 0 To arrayChiavi.Length - 1
+        chiave = arrayChiavi(0)
+        For i = 1 To arrayChiavi.Length - 1
             arrayValori = arrayChiavi(i).Split("|"c)
-            chiave = arrayChiavi(i)
-            StrutturaDaStampare.Add(valore, New List(Of Integer))
-            For j = 0 To arrayValori.Length - 1
+            StrutturaDaStampare.Add(chiave, New List(Of Integer))
+            For j = 0 To arrayValori.Length - 2
                 valore = arrayValori(j)
                 StrutturaDaStampare(chiave).Add(valore)
 
 
             Next
+            chiave = arrayValori(arrayValori.Length - 1)
         Next
 
     End Sub
