@@ -349,7 +349,7 @@ Public Class frmTabelleRisultati_2013
         Me.StepProgress.CurrentStep = 1
         Dim MostraOrario As Boolean
         Dim fileTimeStep As String
-        MostraOrario = chkMostraTimeStep.Checked
+        MostraOrario = chkMostraTimeStep.Checked AndAlso cmbTimeStep.SelectedIndex >= 0
         fileTimeStep = ""
         If MostraOrario Then
             ' Needs a selected step, since the combo index picks the matching file path.
@@ -367,8 +367,8 @@ Public Class frmTabelleRisultati_2013
 
         Select Case Cosa
             Case E_COSA.Energia_Primaria
-                ' Built once and reused on later calls unless the time-step branch above has
-                ' cleared it.
+                ' Built once and reused on later calls unless the time-step branch above or the
+                ' time-step check box handler has cleared it.
                 If (Energia_Primaria Is Nothing) Then
                     Energia_Primaria = New clGriglia_EnergiaPrimaria(Edificio, progettoCorrente, folderTemp, MostraOrario, GetGrid(), Me.StepProgress.Progress, fileTimeStep, Diagnosi, Confronta, GUID_Scenario, Tailored)
                 End If
@@ -626,9 +626,6 @@ Public Class frmTabelleRisultati_2013
                 If Not hoedificioRiferimento Then Continue For
             End If
 
-            If status IsNot Nothing Then
-                status.Stato = NomeCosa()
-            End If
             ' c counts only exported sections, so it stays within the maxPagine sheets while i
             ' jumps over skipped ones.
             worksheet = workbook.Worksheets(c)
@@ -636,6 +633,9 @@ Public Class frmTabelleRisultati_2013
             ' distinct and under Excel's 31-character sheet name limit.
             Cosa = i
             worksheet.Name = NomeCosa()
+            If status IsNot Nothing Then
+                status.Stato = NomeCosa()
+            End If
 
             Crea(i)
 
@@ -835,11 +835,14 @@ Public Class frmTabelleRisultati_2013
 
 
     ''' <summary>
-    ''' Toggling the check box only enables the combo. The tables change on the next Crea, for
-    ''' example when a step is picked.
+    ''' Toggling the check box enables the combo and drops the cached wrappers. The tables change
+    ''' on the next Crea, for example when a step is picked.
     ''' </summary>
     Private Overloads Sub chkMostraTimeStep_CheckedChanged(sender As Object, e As CheckBoxChangeEventArgs) Handles chkMostraTimeStep.CheckedChanged
         cmbTimeStep.Enabled = chkMostraTimeStep.Checked
+        Generazione = Nothing
+        Illuminazione = Nothing
+        Energia_Primaria = Nothing
     End Sub
 
     ''' <summary>
@@ -850,7 +853,7 @@ Public Class frmTabelleRisultati_2013
     Private Sub btn_relazioneSingola_Click(sender As Object, e As EventArgs) Handles btn_relazioneSingola.Click
         Dim MostraOrario As Boolean
         Dim fileTimeStep As String
-        MostraOrario = chkMostraTimeStep.Checked
+        MostraOrario = chkMostraTimeStep.Checked AndAlso cmbTimeStep.SelectedIndex >= 0
         fileTimeStep = ""
         If MostraOrario Then
             fileTimeStep = pListaFilesTimeStep(cmbTimeStep.SelectedIndex)
@@ -1028,7 +1031,7 @@ Public Class frmTabelleRisultati_2013
 
         Dim fileTimeStep As String
         fileTimeStep = ""
-        If chkMostraTimeStep.Checked Then
+        If chkMostraTimeStep.Checked AndAlso cmbTimeStep.SelectedIndex >= 0 Then
             fileTimeStep = pListaFilesTimeStep(cmbTimeStep.SelectedIndex)
             ' devo ricaricare tutto
             'reinizializzo illuminazione e generazione perchè da rieseguire...
@@ -1039,7 +1042,7 @@ Public Class frmTabelleRisultati_2013
         End If
 
 
-        Dim file As String = RelazioneDettagliDelCalcolo("", cmbUm.SelectedIndex, Diagnosi, Confronta, GUID_Scenario, Tailored, StepProgress.Progress, fileTimeStep, chkMostraTimeStep.Checked)
+        Dim file As String = RelazioneDettagliDelCalcolo("", cmbUm.SelectedIndex, Diagnosi, Confronta, GUID_Scenario, Tailored, StepProgress.Progress, fileTimeStep, fileTimeStep <> "")
 
         If System.IO.File.Exists(file) Then
             chiediEApri(file)
@@ -1267,6 +1270,7 @@ Public Class frmTabelleRisultati_2013
             End If
             GestoreTxtControl.SalvaFile(tc, frm.FileName)
             tc.Dispose()
+            gController.Dispose()
             ' The first entry is not deleted; normally it is the cover template from the templates
             ' folder. Without that template the first entry is stampa_H.doc, which then stays in
             ' folderTemp.
@@ -1448,6 +1452,14 @@ Public Class frmTabelleRisultati_2013
         On Error Resume Next
         If (progettoCorrente.IsCalcolatoMotoreCENED2) Then
             CreaXML_daCened()
+            Generazione = Nothing
+            Illuminazione = Nothing
+            Energia_Primaria = Nothing
+            Dim c As E_COSA = Me.Cosa
+            For idx = 0 To 9
+                If Grid(idx) IsNot Nothing AndAlso idx <> c Then Crea(idx)
+            Next
+            Me.Cosa = c
         End If
 
 
