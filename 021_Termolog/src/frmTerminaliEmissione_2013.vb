@@ -342,6 +342,7 @@ Public Class frmTerminaliEmissione_2013
             txtPt.Value = F.Elemento.Qn
             txtCoefficienteMoltiplicatore.Focus()
         End If
+        F.Dispose()
 
     End Sub
 
