@@ -81,12 +81,14 @@ Partial Public Class frmTermolog
                         strfiletrasf = IO.Path.Combine(pathdest, strfiletrasf)
 
                         ' File.Move does not overwrite, so an existing destination file is deleted
-                        ' first.
-                        If IO.File.Exists(strfiletrasf) Then
-                            IO.File.Delete(strfiletrasf)
-                        End If
+                        ' first. A file already in its destination is left where it is.
+                        If Not String.Equals(IO.Path.GetFullPath(filesorgente), IO.Path.GetFullPath(strfiletrasf), StringComparison.OrdinalIgnoreCase) Then
+                            If IO.File.Exists(strfiletrasf) Then
+                                IO.File.Delete(strfiletrasf)
+                            End If
 
-                        IO.File.Move(filesorgente, strfiletrasf)
+                            IO.File.Move(filesorgente, strfiletrasf)
+                        End If
 
                     Next
 
@@ -132,12 +134,14 @@ Partial Public Class frmTermolog
                 If System.IO.Path.GetFileName(pntx).Contains("'") = True Then
                     filetmp = Path.Combine(FolderTemp, System.IO.Path.GetFileName(pntx).Replace("'", "`"))
 
-                    System.IO.File.Copy(pntx, filetmp)
+                    If Not File.Exists(filetmp) Then
+                        System.IO.File.Copy(pntx, filetmp)
 
-                    ' The original is deleted only when a file with the new name is present
-                    ' afterwards.
-                    If File.Exists(filetmp) Then
-                        System.IO.File.Delete(pntx)
+                        ' The original is deleted only when a file with the new name is present
+                        ' afterwards.
+                        If File.Exists(filetmp) Then
+                            System.IO.File.Delete(pntx)
+                        End If
                     End If
 
                 End If
@@ -542,6 +546,7 @@ Partial Public Class frmTermolog
         ' These values are captured before the switch so that the original can get them back after
         ' the copy has been written.
         Dim imposta_Superbonus As Boolean = progettoCorrente.SuperBonus
+        Dim imposta_SoloCertificazione As Boolean = progettoCorrente.SoloCERTIFICAZIONE
 
         Dim cperinv As Boolean = progettoCorrente.EseguiCalcoloProgetto_Invernale
         Dim cperest As Boolean = progettoCorrente.EseguiCalcoloProgetto_Estivo
@@ -605,13 +610,8 @@ Partial Public Class frmTermolog
         clectmp = Nothing
 
 
-        ' SoloCERTIFICAZIONE is set to the opposite of the target kind, on the basis that the
-        ' source was of the other kind.
-        If Not boolCerx Then
-            progettoCorrente.SoloCERTIFICAZIONE = True
-        Else
-            progettoCorrente.SoloCERTIFICAZIONE = False
-        End If
+        ' SoloCERTIFICAZIONE gets back the value the original had before the conversion.
+        progettoCorrente.SoloCERTIFICAZIONE = imposta_SoloCertificazione
 
         progettoCorrente.SuperBonus = imposta_Superbonus
         progettoCorrente.EseguiCalcoloProgetto_Invernale = cperinv
