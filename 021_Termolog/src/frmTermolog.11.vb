@@ -416,6 +416,7 @@ Partial Public Class frmTermolog
 
 
         If sorgenteCer = False Then
+            progettoCorrente.SoloProgettoPDC = False
             progettoCorrente.SoloCERTIFICAZIONE = True
         Else
             progettoCorrente.SoloCERTIFICAZIONE = False
