@@ -256,13 +256,14 @@ Partial Public Class frmTermolog
             Relazione_Scegli_Certificazione_2013 = True
 
         Else
-            Dim frmQuale As New frmSeleziona_QualeUI_TermoautonomoH_2013(pEdificio)
-            If frmQuale.ShowDialog = Windows.Forms.DialogResult.OK Then
-                GUID_Certificazione = frmQuale.GUID_UI
-                Return True
-            Else
-                Return False
-            End If
+            Using frmQuale As New frmSeleziona_QualeUI_TermoautonomoH_2013(pEdificio)
+                If frmQuale.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    GUID_Certificazione = frmQuale.GUID_UI
+                    Return True
+                Else
+                    Return False
+                End If
+            End Using
         End If
 
     End Function
