@@ -490,6 +490,7 @@ Partial Public Class frmTermolog
                     Programma.opzioniGenerali.legge10.WarningRipristinoFile = Not fAvviso.NonMostrare
                     OpzioniNew.Salva()
                 End If
+                fAvviso.Dispose()
             End If
 
             Dim ilripristino As New frmRipristino(datiRipristino)
@@ -498,6 +499,7 @@ Partial Public Class frmTermolog
                     IO_ApriRelazione(Programma.PathRelXCorrente, False, ilripristino.folderSelezionata)
                 End If
             End If
+            ilripristino.Dispose()
             Return True
         Else
             Return False
