@@ -508,6 +508,7 @@ Partial Public Class frmTermolog
             End If
 
             mtmp.ShowDialog()
+            mtmp.Dispose()
 
             ' After the wizard the request flag is cleared. It is also cleared at the end on every
             ' path, so a request never outlives one call.
