@@ -334,6 +334,7 @@ Partial Public Class frmTermolog
             End If
 
             fr.ShowDialog(Me)
+            fr.Dispose()
         End If
 
 
