@@ -330,7 +330,7 @@ Partial Public Class frmTermolog
                     Console.WriteLine("zip aggiornamento templates scaricato, lo scompatto")
                     Strumenti.Zip.Decomprimi(Programma.Folder_Templates(), ".zip", nomeZip, True, False, Nothing)
                     Console.WriteLine("aggiornamento templates effettuato con successo")
-                    IO.File.Copy(nomeFileRemoto, nomeFileLocale)
+                    IO.File.Copy(nomeFileRemoto, nomeFileLocale, True)
                 Else
                     Console.WriteLine("Errore nel download dello zip di aggiornamento templates")
                 End If
@@ -373,7 +373,7 @@ Partial Public Class frmTermolog
                     Console.WriteLine("zip aggiornamento fogli cic scaricato, lo scompatto")
                     Strumenti.Zip.Decomprimi(IO.Path.Combine(Programma.Folder_INI(), "wizardComputi"), ".zip", nomeZip, True, False, Nothing)
                     Console.WriteLine("aggiornamento fogli cic effettuato con successo")
-                    IO.File.Copy(nomeFileRemoto, nomeFileLocale)
+                    IO.File.Copy(nomeFileRemoto, nomeFileLocale, True)
                 Else
                     Console.WriteLine("Errore nel download dello zip di aggiornamento fogli cic")
                 End If
