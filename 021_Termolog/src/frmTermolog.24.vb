@@ -38,6 +38,10 @@ Partial Public Class frmTermolog
 
 
 				ControlloCalcolo_PreStampa_Legge90(GUID)
+				If pCalcoloPreStampaKO Then
+					MsgBox("Errore durante il calcolo: la stampa non è stata generata.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+					Exit Sub
+				End If
 
 
 				Dim files_Templates_Da_Stampare As List(Of String) = New List(Of String)()
