@@ -263,10 +263,10 @@ Partial Public Class frmTermolog
                 .Qdel_i_SOL += UiI.out_Certificazione_2013.Qdel_i_SOL
 
                 .Q_sol_th += UiI.out_Certificazione_2013.Q_sol_th
-                ' Solar thermal percentages are added across units, not averaged. With two units
-                ' at 30% each, the building gets 60%.
-                .Percentuale_SolareTermico_H += UiI.out_Certificazione_2013.Percentuale_SolareTermico_H
-                .Percentuale_SolareTermico_W += UiI.out_Certificazione_2013.Percentuale_SolareTermico_W
+                ' Solar thermal percentages are area-weighted across units and divided back by
+                ' SNetta_H after the loop. With two units at 30% each, the building gets 30%.
+                .Percentuale_SolareTermico_H += UiI.out_Certificazione_2013.Percentuale_SolareTermico_H * UiI.out_Certificazione_2013.SNetta_H
+                .Percentuale_SolareTermico_W += UiI.out_Certificazione_2013.Percentuale_SolareTermico_W * UiI.out_Certificazione_2013.SNetta_H
 
                 .Qdel_i_SOL_H += UiI.out_Certificazione_2013.Qdel_i_SOL_H
                 .Qdel_i_SOL_W += UiI.out_Certificazione_2013.Qdel_i_SOL_W
@@ -365,7 +365,7 @@ Partial Public Class frmTermolog
             .Ep_W_Limite_ren_PRO /= .SNetta_H
             .Ep_W_Limite_nren_CER /= .SNetta_H
             .Eta_g_W_limite_nren_CER = .Ep_invol_W / .Ep_W_Limite_nren_CER
-            .Eta_g_W_limite_nren_PRO = .Ep_invol_W / (.Ep_W_Limite_nren_PRO + .Ep_W_Limite_ren_PRO)
+            .Eta_g_W_limite_nren_PRO = .Ep_invol_W_limite_PRO / (.Ep_W_Limite_nren_PRO + .Ep_W_Limite_ren_PRO)
 
             ' The same ordering applies to domestic hot water: efficiencies first, then zeroing
             ' when the service is absent in the pre-works state.
@@ -448,6 +448,8 @@ Partial Public Class frmTermolog
             .ASolEst_ASupUtile_limite_PRO = clFunzioni_11300.Legge90_EDIFICIO_RIFERIMENTO_PROGETTO_ASolEst_ASupUtile_Limite(.Classificazione)
 
             .Yie /= .SNetta_H
+            .Percentuale_SolareTermico_H /= .SNetta_H
+            .Percentuale_SolareTermico_W /= .SNetta_H
 
 
             If ClGlobal.prog.IsTrento Then
