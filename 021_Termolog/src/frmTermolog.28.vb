@@ -175,7 +175,7 @@ Partial Public Class frmTermolog
 
                 ' An empty segnalazioniXML after a CENED+2 run means the engine stopped before
                 ' calculating. Only then is the retry message shown.
-                If progettoCorrente.IsCalcolatoMotoreCENED2 Then
+                If progettoCorrente.IsVerificatoMotoreCENED2 Then
                     If CENED20.ClCENED_Plus_2_0.segnalazioniXML.Count = 0 Then
                         ctrDetrazioni.CtrIndiciCalcolo.MostraErroriCalcolo("Il motore CENED+2 si è interrotto senza avviare il calcolo. Seleziona il pulsante ""Calcolo"" per riprovare")
                     End If
@@ -435,7 +435,7 @@ Partial Public Class frmTermolog
             fileCancella.Add("QualitaFabbricato2.png")
 
             For Each sf As String In fileCancella
-                If IO.File.Exists(sf) Then IO.File.Delete(sf)
+                If IO.File.Exists(IO.Path.Combine(ClGlobal.folderTemp, sf)) Then IO.File.Delete(IO.Path.Combine(ClGlobal.folderTemp, sf))
             Next
 
         End If
