@@ -20,9 +20,10 @@ Partial Public Class frmTermolog
 #Region "CENED"
 
   Private Sub CtrHOME_Risultati_Calcolo_CENED2(Optional ByVal regionale As Boolean = False, Optional ByRef esito As Boolean = False, Optional usaAnagraficheFake As Boolean = False)
-    ' Any failing step is skipped and the run carries on, so later steps can run even when an
-    ' earlier one failed; esito is the only result the caller gets back.
-    On Error Resume Next
+    ' A failing step up to the engine's answer stops the run, puts back the real registry and data
+    ' and leaves esito False; esito is the only result the caller gets back.
+    Dim fakeAttive As Boolean = False
+    On Error GoTo ErroreCalcolo
 
     If Not ClCENED_Plus_2_0.TestAvvio Then Exit Sub
 
@@ -36,15 +37,14 @@ Partial Public Class frmTermolog
     ui.Owner = Me
     ui.GUIDUI = ClCENED_Plus_2_0.GetLastGUID
 
+    ' With no unit the check below tells the user and stops the run.
     If pEdificio.UnitàImmobiliari.Count > 0 Then
       If ui.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
-    Else
-      ui.GUIDUI = pEdificio.UnitàImmobiliari(0).GUID
     End If
 
     ' Fake registry and data replace the real ones for this run. They are put back at the end, or
     ' on the early exit after a failed check.
-    If usaAnagraficheFake Then ClCENED_Plus_2_0.settaAnagraficheFake() : ClCENED_Plus_2_0.settaDatiFake()
+    If usaAnagraficheFake Then ClCENED_Plus_2_0.settaAnagraficheFake() : ClCENED_Plus_2_0.settaDatiFake() : fakeAttive = True
     ClCENED_Plus_2_0.SetLastGUID(ui.GUIDUI)
 
     Dim EsportaPDF As String = String.Empty
@@ -85,6 +85,9 @@ Partial Public Class frmTermolog
     ' The final XML is copied only when there is neither a calculation error nor an XML error.
     ' Logs and report are copied either way.
     If Not ClCENED_Plus_2_0.ErroreDiCalcolo AndAlso Not ClCENED_Plus_2_0.ErroreXML Then ClCENED_Plus_2_0.CopiaXML_Finale(Programma.Folder_Temp_CENED(ClGlobal.folderTemp), "StatoDiFatto")
+
+    ' The steps below show and store the results: a failing one is skipped, as before.
+    On Error Resume Next
 
     progettoCorrente.DecretoUltimoCalcolo = clProgetto.eDECRETO.Legge90_LOMBARDIA
     If regionale Then
@@ -184,6 +187,12 @@ Partial Public Class frmTermolog
     ' esito is True only when the engine reports no calculation error and EsportaPDF is still
     ' empty, whether Nothing or blank.
     esito = (Not ClCENED_Plus_2_0.EscoPerErroreDiCalcolo()) AndAlso (IsNothing(EsportaPDF) OrElse EsportaPDF.Trim = "")
+    Exit Sub
+
+ErroreCalcolo:
+    esito = False
+    If fakeAttive Then ClCENED_Plus_2_0.ripristinaAnagrafiche() : ClCENED_Plus_2_0.ripristinaDati()
+    Me.Cursor = System.Windows.Forms.Cursors.Arrow
   End Sub
 
   ''' <summary>
