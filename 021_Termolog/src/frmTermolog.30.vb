@@ -113,12 +113,11 @@ Partial Public Class frmTermolog
                         Dim EstUltimo As Date = Date.MinValue
 
                         For Each zR As Archivi.Edificio.clZonaRiscaldata_11300 In zoneRisc
-                            ' A zone counts when it belongs to the requested unit, or when the
+                            ' A zone counts when it belongs to this certification's unit, or when the
                             ' certification is named "intero edificio" in any letter case; in that
-                            ' case every zone contributes. If SoloQuestaGUID is empty and the
-                            ' certification has another name, no zone matches, the bounds stay at
+                            ' case every zone contributes. If no zone matches, the bounds stay at
                             ' their sentinels and both durations come out 0.
-                            If zR.GUID_UI = SoloQuestaGUID OrElse clC.Nome_Certificazione.ToLower.Equals("intero edificio") Then
+                            If zR.GUID_UI = clC.GUID_Certificazione OrElse clC.Nome_Certificazione.ToLower.Equals("intero edificio") Then
                                 ' Only a first heating day in September or later and a last
                                 ' heating day in May or earlier are accepted, so the heating
                                 ' season is read as crossing the new year. Years of 1900 or below
@@ -841,7 +840,7 @@ Partial Public Class frmTermolog
                     .CellType = "PictureBox"
                     Dim style As PictureBoxStyleProperties
                     style = New PictureBoxStyleProperties(stileCella)
-                    style.Image = OImmaginerisp
+                    style.Image = DirectCast(OImmaginerisp.Clone, Image)
                     style.SizeMode = PictureBoxSizeMode.Zoom
                 End With
                 DirectCast(stileCella, Syncfusion.Styles.StyleInfoBase).Dispose()
