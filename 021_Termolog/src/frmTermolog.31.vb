@@ -953,7 +953,7 @@ Partial Public Class frmTermolog
             style.CellType = "PictureBox"
             Dim properties As Termolog.Strumenti.PictureBoxStyleProperties =
             New Termolog.Strumenti.PictureBoxStyleProperties(style)
-            properties.Image = img
+            properties.Image = CType(img.Clone, Image)
             properties.SizeMode = PictureBoxSizeMode.Zoom
             style.Dispose()
 
