@@ -231,13 +231,6 @@ Partial Public Class frmTermolog
                         GridCalcolo(NRiga_GridCalcolo, 3).Text = IIf(VersioneDEMO, "demo", Format((certificazione_output.Qcnd / 3.6), "#,##0.0"))
                     End If
 
-                    If Not isNumero(certificazione_output.Qcnd) Then
-                        msg_errore = msg_errore & GridCalcolo(NRiga_GridCalcolo, 2).Text + vbCrLf
-                        GridCalcolo(NRiga_GridCalcolo, 3).Text = "?"
-                    Else
-                        GridCalcolo(NRiga_GridCalcolo, 3).Text = IIf(VersioneDEMO, "demo", Format((certificazione_output.Qcnd / 3.6), "#,##0.0"))
-                    End If
-
                     GridCalcolo(NRiga_GridCalcolo, 4).Text = "kWh"
                     GridCalcolo(NRiga_GridCalcolo, 4).Borders.Right = Griglia.bordoGrigioChiaro
 
@@ -1273,13 +1266,13 @@ Partial Public Class frmTermolog
                 GridCalcolo(NRiga_GridCalcolo, 5).Text = My.Resources.Efficienza_globale_stagionale
                 GridCalcolo(NRiga_GridCalcolo, 6).Text = "ηW,tot"
 
-                If Not isNumero(certificazione_output.Eta_g_W_tot) Then
+                If Not isNumero(If(prog.SoloCERTIFICAZIONE, certificazione_output.Eta_g_W_nren, certificazione_output.Eta_g_W_tot)) Then
                     msg_errore = msg_errore & GridCalcolo(NRiga_GridCalcolo, 6).Text + vbCrLf
                     GridCalcolo(NRiga_GridCalcolo, 7).Text = "?"
                 Else
                     ' The heating and cooling rows pick their efficiency into a variable first;
-                    ' this row formats it inline. The isNumero test above is made on Eta_g_W_tot
-                    ' in both modes.
+                    ' this row formats it inline. The isNumero test above is made on the value
+                    ' shown.
                     If prog.SoloCERTIFICAZIONE Then
                         GridCalcolo(NRiga_GridCalcolo, 7).Text = IIf(VersioneDEMO, "demo", Format(certificazione_output.Eta_g_W_nren, "#,##0.000"))
                     Else
@@ -1308,7 +1301,7 @@ Partial Public Class frmTermolog
                 GridCalcolo(NRiga_GridCalcolo, 12).Text = ""
 
                 If md_VerificheDiLegge.RICHIEDE_VERIFICA_Legge90_EtagH_EtagW_EtagC Then
-                    trovato = (certificazione_output.Eta_g_W_tot < parametroTrovato_blocco)
+                    trovato = (If(prog.SoloCERTIFICAZIONE, certificazione_output.Eta_g_W_nren, certificazione_output.Eta_g_W_tot) < parametroTrovato_blocco)
                     Griglia_MostraRisultati_2013_VERIFICA(NRiga_GridCalcolo, trovato, GridCalcolo)
                 End If
                 GridCalcolo(NRiga_GridCalcolo, 12).Borders.Right = Griglia.bordoGrigioChiaro
@@ -2138,8 +2131,7 @@ Partial Public Class frmTermolog
 
             GridCalcolo.Tag = "A"
             ' msg_errore gets one line per missing cell, not per distinct symbol. With several
-            ' certificates, or with the duplicated QC,nd test, the same symbol can appear more
-            ' than once.
+            ' certificates, the same symbol can appear more than once.
             MsgBox(My.Resources.Attenzione_non_sono_riuscito_a0 + Chr(13) + msg_errore, MsgBoxStyle.Information, My.Resources.Attenzione)
 
         End If
