@@ -60,7 +60,12 @@ Partial Public Class frmTermolog
         ClGlobal.OutputXML_IMPIANTO_ParametriDefault(azzeramentoObbligatorio)
 
         'Pulisco il vecchio foglio e predispongo il nuovo
+        Dim vecchi(CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.Count - 1) As Control
+        CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.CopyTo(vecchi, 0)
         CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.Clear()
+        For Each vecchio As Control In vecchi
+            vecchio.Dispose()
+        Next
         ' The grid is hidden and the paginated panel is shown, but Grid90 is still filled below
         ' and saved by Grid90_Salva at the end.
         CtrHOME_Risultati1.ctrLegge90.Grid90.Visible = False

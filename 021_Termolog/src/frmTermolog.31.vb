@@ -41,7 +41,12 @@ Partial Public Class frmTermolog
         Call ClGlobal.OutputXML_IMPIANTO_ParametriDefault(E_Cosa)
         ' Old summary panels are removed before the new ones are added. The classic grid is hidden
         ' behind the new panel view, but it is still filled and saved.
+        Dim vecchi(ctrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.Count - 1) As Control
+        ctrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.CopyTo(vecchi, 0)
         ctrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.Clear()
+        For Each vecchio As Control In vecchi
+            vecchio.Dispose()
+        Next
         ctrHOME_Risultati1.ctrLegge90.Grid90.Visible = False
         ctrHOME_Risultati1.ctrLegge90.panelNuoviRisultati.Visible = True
 

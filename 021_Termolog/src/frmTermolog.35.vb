@@ -252,8 +252,6 @@ Partial Public Class frmTermolog
             ' replaces those set earlier.
             CtrHOME_Risultati1.getGrid90.BaseStylesMap("Standard").StyleInfo.ImageList = CtrHOME_Risultati1.getImageList2
 
-            CtrHOME_Risultati1.getGrid90.EndUpdate(True)
-            CtrHOME_Risultati1.getGrid90.Refresh()
             CtrHOME_Risultati1.Mostra()
 
 
@@ -262,6 +260,8 @@ Partial Public Class frmTermolog
             LogWriter.Log.WriteException(ex)
 
         Finally
+            CtrHOME_Risultati1.getGrid90.EndUpdate(True)
+            CtrHOME_Risultati1.getGrid90.Refresh()
             ' Results mode is set even when loading failed.
             CtrHOME_Risultati1.Modalita_MOSTRA_RISULTATI()
             Me.Cursor = Cursors.Arrow
@@ -333,7 +333,12 @@ Partial Public Class frmTermolog
 
             ' Layout is suspended so the views added below are arranged once, at ResumeLayout.
             CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.SuspendLayout()
+            Dim vecchi(CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.Count - 1) As Control
+            CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.CopyTo(vecchi, 0)
             CtrHOME_Risultati1.ctrLegge90.panelFoglioRisultati.Controls.Clear()
+            For Each vecchio As Control In vecchi
+                vecchio.Dispose()
+            Next
             ' The old grid is hidden and the paged panel is shown in its place.
             CtrHOME_Risultati1.ctrLegge90.Grid90.Visible = False
             CtrHOME_Risultati1.ctrLegge90.panelNuoviRisultati.Visible = True
