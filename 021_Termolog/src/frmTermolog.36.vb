@@ -113,6 +113,7 @@ Partial Public Class frmTermolog
             If AbilitazioneCache.Cache.AbilitatoMotoreDinamico(True) Then Climate_CaricaDatiCalcolo(frm.MotoreOrario)
         End If
 
+        frm.Dispose()
         frm = Nothing
 
     End Sub
@@ -212,6 +213,7 @@ Partial Public Class frmTermolog
         ' the modal form is shown.
         Dim FRM = New frmComputoMateriali(Programma.Nome_dbRelazioneCorrente(Me.FolderTemp), Me.FolderTemp, progettoCorrente)
         FRM.ShowDialog()
+        FRM.Dispose()
         IO_AutoSave_InibisciTemporaneo(False)
     End Sub
 
