@@ -443,8 +443,9 @@ Partial Public Class frmTermolog
         If Abilitazione.AbilitatoPontiTermiciFEM(True) Then
             Programma.Termolog_AvviaPonti("", "", Programma.Nome_db, False)
         Else
-            Dim form As New frm_Ponte2(Nothing, 0, True, False, FolderTemp, True)
-            form.ShowDialog(Me)
+            Using form As New frm_Ponte2(Nothing, 0, True, False, FolderTemp, True)
+                form.ShowDialog(Me)
+            End Using
         End If
     End Sub
 
@@ -564,17 +565,19 @@ Partial Public Class frmTermolog
         myGuid = CtrHOME_Zone1.CtrLeZone1.GUID_UISelezionata
         If myGuid = "" Then
             MsgBox(My.Resources.E_necessario_selezionare_l_uni0, MsgBoxStyle.Information, My.Resources.Attenzione)
+            Exit Sub
         End If
-        Dim form As New frmNumero
-        ' Each confirmed count runs one Copy/Paste pair. For example 3 gives three pastes, and 0
-        ' or less gives none.
-        If form.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            del = form.Numero
-            For i As Integer = 1 To del
-                CtrHOME_Zone1.CtrLeZone1.CopiaToolStripMenuItem.PerformClick()
-                CtrHOME_Zone1.CtrLeZone1.IncollaToolStripMenuItem.PerformClick()
-            Next
-        End If
+        Using form As New frmNumero
+            ' Each confirmed count runs one Copy/Paste pair. For example 3 gives three pastes, and 0
+            ' or less gives none.
+            If form.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                del = form.Numero
+                For i As Integer = 1 To del
+                    CtrHOME_Zone1.CtrLeZone1.CopiaToolStripMenuItem.PerformClick()
+                    CtrHOME_Zone1.CtrLeZone1.IncollaToolStripMenuItem.PerformClick()
+                Next
+            End If
+        End Using
 
     End Sub
 
@@ -596,6 +599,7 @@ Partial Public Class frmTermolog
 
         If CtrHOME_Zone1.CtrLeZone1.GUID_UISelezionata = "" Then
             MsgBox(My.Resources.E_necessario_selezionare_l_uni1, MsgBoxStyle.Information, My.Resources.Attenzione)
+            Exit Sub
         End If
         ' A unit cannot be deleted while it still holds zones; they must be removed first.
         If CtrHOME_Zone1.CtrLeZone1.ContaZoneUISelezionata() > 0 Then
