@@ -836,7 +836,7 @@ Partial Public Class frmTermolog
         End If
 
         If TABAttuale Is newTabVerifiche Then
-            pTooltip1.SetToolTip(PanelWizard_Previous, My.Resources.Torna_alla_selezione_delle_str)
+            pTooltip1.SetToolTip(PanelWizard_Previous, My.Resources.Torna_al_calcolo_del_fabbisogn)
             pTooltip1.SetToolTip(PanelWizard_Next, My.Resources.Passa_alla_stampa_dei_document)
         End If
 
