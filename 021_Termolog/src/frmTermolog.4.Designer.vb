@@ -34,7 +34,7 @@ Partial Class frmTermolog
         Me.btnRelazione_VENT.ImageTextSpacing = 3
         Me.btnRelazione_VENT.ItemAlignment = DevComponents.DotNetBar.eItemAlignment.Far
         Me.btnRelazione_VENT.Name = "btnRelazione_VENT"
-        Me.btnRelazione_VENT.PaddingLeft = Me.nrUIRisultati
+        Me.btnRelazione_VENT.PaddingLeft = 10
         Me.btnRelazione_VENT.PaddingTop = 3
         Me.btnRelazione_VENT.TextAlignment = System.Drawing.StringAlignment.Far
         Me.btnRelazione_VENT.TextLineAlignment = System.Drawing.StringAlignment.Near
@@ -460,6 +460,7 @@ Partial Class frmTermolog
         'btnInvolucro_Calcolo_FLDm
         '
         Me.btnInvolucro_Calcolo_FLDm.Name = "btnInvolucro_Calcolo_FLDm"
+        resources.ApplyResources(Me.btnInvolucro_Calcolo_FLDm, "btnInvolucro_Calcolo_FLDm")
         '
         'btnInvolucro_Calcolo_Sdisp
         '
