@@ -487,6 +487,7 @@ Partial Class frmTermolog
 
         End If
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -650,10 +651,11 @@ Partial Class frmTermolog
                 End If
 
                 ' Overwrites any report already at the target name. Loading below happens only if
-                ' the file is then present.
+                ' the copy succeeded and the file is then present.
+                Err.Clear()
                 IO.File.Copy(frm.nomeFileFinale, document, True)
 
-                If IO.File.Exists(document) Then
+                If Err.Number = 0 AndAlso IO.File.Exists(document) Then
 
                     If Programma.VersioneDEMO Then
                         ApriFile(document, True, True)
@@ -666,6 +668,7 @@ Partial Class frmTermolog
                 End If
 
             End If
+            frm.Dispose()
         Else
             document = ctrHOME_Stampa1.GetNomeStampaDiagnosiConsip
             If Programma.VersioneDEMO Then
