@@ -472,6 +472,7 @@ Partial Public Class frmTermolog
 
         Dim frm As New frm_Illuminazione(progettoCorrente)
         frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
 
     End Sub
