@@ -256,6 +256,7 @@ Partial Public Class frmTermolog
 
             End If
 
+            w.Dispose()
             w = Nothing
 
         Else
@@ -286,6 +287,7 @@ Partial Public Class frmTermolog
                 CtrDispersioni1.Ig1.Aggiorna(False)
 
             End If
+            newww.Dispose()
         End If
 
     End Sub
@@ -366,7 +368,7 @@ Partial Public Class frmTermolog
 
             ' The full label is parked in Tag before the text is blanked. The wide branch puts it
             ' back only when Tag is not empty.
-            btnInvolucro_tabellareGrafico.Tag = btnInvolucro_tabellareGrafico.Text
+            If btnInvolucro_tabellareGrafico.Text <> "" Then btnInvolucro_tabellareGrafico.Tag = btnInvolucro_tabellareGrafico.Text
             btnInvolucro_tabellareGrafico.Text = ""
             btnInvolucro_StampaEsporta.Text = ""
             btnInvolucro_tabella.Text = ""
@@ -527,6 +529,7 @@ Partial Public Class frmTermolog
         If o.FileSelezionato <> "" Then
             homeApriFile(o.FileSelezionato, True)
         End If
+        o.Dispose()
 
     End Sub
 
