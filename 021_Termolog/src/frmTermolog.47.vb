@@ -67,7 +67,7 @@ Partial Class frmTermolog
                 p1.Name = chiaveCartella
                 diz_fin.Add(chiaveCartella.ToLower, p1)
             End If
-            If pc IsNot Nothing Then
+            If pc IsNot Nothing AndAlso Not pc.SubItems.Contains(p1) Then
                 pc.SubItems.Add(p1)
             End If
             ' Only the top folder of the chain goes into fin. Deeper folders are reached through
@@ -131,14 +131,14 @@ Partial Class frmTermolog
             For i As Integer = 0 To 2
                 CType(p.SubItems(i), DevComponents.DotNetBar.ButtonItem).Checked = False
             Next
-            CType(sender, DevComponents.DotNetBar.ButtonItem).Checked = (Programma.opzioniGenerali.IG.ElencoStrutture = 0)
+            CType(sender, DevComponents.DotNetBar.ButtonItem).Checked = True
         End If
     End Sub
     Private Sub IG_SfogliaFinestre(sender As Object, e As EventArgs)
         On Error Resume Next
         ' Tag format is "type|id". An empty id is passed as Nothing.
         Dim s() As String = sender.tag.ToString.Split(CChar("|"))
-        CtrDispersioni1.MostraSelettore(s(0), IIf(s(1) = "", Nothing, CInt(s(1))), "")
+        CtrDispersioni1.MostraSelettore(s(0), If(s(1) = "", Nothing, CObj(CInt(s(1)))), "")
     End Sub
     Private Sub IG_CreaNuovaStruttura(sender As Object, e As EventArgs)
         On Error Resume Next
@@ -201,7 +201,7 @@ Partial Class frmTermolog
         t2 = CStr(strutture.Tag)
         Dim s() As String = t2.ToString.Split(CChar("|"))
         If Programma.isLogicalInterno(False) Then
-            CtrDispersioni1.MostraSelettore(s(0), IIf(s(1) = "", Nothing, CInt(s(1))), nomestr)
+            CtrDispersioni1.MostraSelettore(s(0), If(s(1) = "", Nothing, CObj(CInt(s(1)))), nomestr)
         End If
     End Sub
     ''' <summary>
