@@ -440,6 +440,7 @@ Partial Public Class frmTermolog
         Dim FRM As New frmSchemi
         ' The schematics window is modal, so the main form is blocked until it is closed.
         FRM.ShowDialog()
+        FRM.Dispose()
 
     End Sub
 #Enable Warning BC42105 ' Alcune vie di esecuzione non restituiscono un valore.
