@@ -84,6 +84,7 @@ Partial Public Class frmTermolog
         End If
 
         If Scenario Is Nothing Then
+            Me.Cursor = Cursors.Arrow
             MsgBox(My.Resources.Non_ho_trovato_nessuno_scenari, vbExclamation, My.Resources.Attenzione)
         Else
             ' S is a pipe-separated list: the scenario GUID, then each substitution GUID, then any
@@ -298,6 +299,7 @@ Partial Public Class frmTermolog
                     NuovaUIDaGenerare = True
                 End If
             Loop While p.ExitCode = -4
+            p.Dispose()
 
         End If
 
