@@ -418,8 +418,8 @@ Partial Public Class frmTermolog
         If Not ClGlobal.prog.SuperBonusProgettista Then Return True
         ' Nothing is checked unless the project was modified since opening.
         If Not ProgettoModificatoApertura Then Return True
-        ' DataCalcolo becomes the later of the last calculation and the last save of the standard
-        ' output XML.
+        ' DataCalcolo becomes the latest of the last calculation, the last save of the standard
+        ' output XML and the last save of the project's key files.
         Dim DataCalcolo As Date = DataLastCalcolo
         Dim fileDatiVerificheMessi As String = clCertificazione_OUTPUT.RecuperaNomeXML(ClGlobal.folderTemp, ClGlobal.edificio.GUID, False, False, False, False, String.Empty, ClGlobal.E_COSA_CALCOLO.STANDARD, False)
 
@@ -427,6 +427,7 @@ Partial Public Class frmTermolog
         If dataCalcoloME > DataCalcolo Then DataCalcolo = dataCalcoloME
 
         dataCalcoloME = DataLastSave_FileFondamentali
+        If dataCalcoloME > DataCalcolo Then DataCalcolo = dataCalcoloME
         ' The detractions XML must not be older than that time; otherwise the legal verifications
         ' are stale.
         fileDatiVerificheMessi = BonusFiscali.clIstanzaDetrazioni.RecuperaNomeXML(ClGlobal.folderTemp, String.Empty)
