@@ -477,6 +477,7 @@ Partial Public Class frmTermolog
         frmF2Disp = New frmDispersioni
         frmF2Disp.ctrDispe = CtrDispersioni1
         frmF2Disp.ShowDialog()
+        frmF2Disp.Dispose()
     End Sub
 
     Private Sub ctrHOME_Stampa2_ChiediModificaDocumento(sender As Object, e As EventArgs) Handles ctrHOME_Stampa2.ChiediModificaDocumento
