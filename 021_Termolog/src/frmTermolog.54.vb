@@ -100,6 +100,7 @@ Partial Public Class frmTermolog
                         status.Dispose()
                     End If
                 End If
+                struttureDaStampare.Dispose()
 
             Case ctrHOME_Stampa.E_STAMPE.RELAZIONE_SOLARE_TERMICO, ctrHOME_Stampa.E_STAMPE.RELAZIONE_SOLARE_FOTO
                 MsgBox("Accedi al pannello per produrre una relazione di calcolo", vbInformation, My.Resources.Resources.Attenzione)
@@ -259,8 +260,8 @@ Partial Public Class frmTermolog
             If ItemPanel2.Items.Count = 0 Then Exit Sub
             Dim sTesto As String = txtStampaAPECerca.Text.ToLower
 
-            ' The search starts at index 2, so the first two entries are never matched.
-            For i As Integer = 2 To ItemPanel2.Items.Count - 1
+            ' The search starts at the first entry.
+            For i As Integer = 0 To ItemPanel2.Items.Count - 1
                 Dim b As ButtonItem = ItemPanel2.Items(i)
                 If b.Text.ToLower.Contains(sTesto) Then
                     ItemPanel2.SelectedItem = b
@@ -483,6 +484,8 @@ Partial Public Class frmTermolog
         If progettoCorrente.SuperBonusCertificatore Then
             ' finestra superbonus
             If Not ControllaCalcoloVerificheStampa() Then
+                finestraStato.Close()
+                finestraStato.Dispose()
                 Exit Sub
             End If
 
@@ -491,6 +494,8 @@ Partial Public Class frmTermolog
             Dim scn = elencoScenari.Find(TERMOLOG.Archivi.ClGlobal.prog.SuperBonus_GUID_Scenario)
             If scn Is Nothing Then
                 MsgBox("Nessun intervento selezionato per il SuperBonus", vbExclamation, My.Resources.Resources.Attenzione)
+                finestraStato.Close()
+                finestraStato.Dispose()
                 Exit Sub
             Else
                 scenarioDA_Applicare = New TERMOLOG.Archivi.Certificazione.ScenarioDaApplicare(scn, pEdificio().GUID)
