@@ -347,7 +347,7 @@ Partial Public Class frmTermolog
             ' The extension is taken after the last dot, so "x.relx.zip" would give ".zip"; the
             ' ticket path above is already rewritten to the inner file.
             Select Case dlgApri.FileName.Substring(dlgApri.FileName.LastIndexOf("."), dlgApri.FileName.Length - dlgApri.FileName.LastIndexOf(".")).ToLower()
-                Case ".relx", ".tcnd", ".cerx", ".bonx"
+                Case ".relx", ".tcnd", ".cerx", ".bonx", ".pdcy"
                     IO_ApriRelazione(dlgApri.FileName, False, "")
                     If ImportaAnagraficheinDB Then
                         leggiAnagraficheRelazione()
