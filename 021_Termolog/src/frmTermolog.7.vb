@@ -41,8 +41,8 @@ Partial Public Class frmTermolog
 
 
     Public Function IO_ImportaXML_CENED2_0(Optional ByVal nomeFile As String = "") As Boolean
-        ' Errors are swallowed and execution moves to the next statement, so True is returned
-        ' whenever a file was chosen, and autosave is still re-enabled at the end.
+        ' Errors are swallowed and execution moves to the next statement; a file that cannot be
+        ' read returns False, and autosave is still re-enabled at the end.
         On Error Resume Next
         Generale_controllaChiaveNelProgramma()
 
@@ -66,6 +66,16 @@ Partial Public Class frmTermolog
 
         Dim input As CENED_2_0.datiInput = convertitore.Deserialize(nomeFile)
         convertitore.RecuperaDati(nomeFile, FolderTemp, False, input, pEdificio, nomeFile, ProgressBar, lblStatus)
+
+        ' A file that could not be read has no certificate data: RecuperaDati said so and left the
+        ' project untouched.
+        If input Is Nothing OrElse input.certificazione Is Nothing OrElse input.certificazione.datiEdificio Is Nothing Then
+            ProgressBar.Visible = False
+            lblStatus.Visible = False
+            IO_AutoSave_InibisciTemporaneo(False)
+
+            Return False
+        End If
 
         progettoCorrente.Carica()
 
