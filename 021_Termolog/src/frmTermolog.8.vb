@@ -248,6 +248,7 @@ Partial Public Class frmTermolog
       processaux.Start()
       ' Blocks the UI thread until the converter exits.
       processaux.WaitForExit()
+      processaux.Dispose()
 
       cambiatoVersione11300 = True
 
