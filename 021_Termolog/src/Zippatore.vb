@@ -607,11 +607,12 @@ Public Class Zippatore
 			Next
 
 			' Files ending in _sfasa.bmp are passed to Immagini.ConvertiInJPG, and each BMP is
-			' deleted afterwards.
+			' deleted once its conversion went through; a failed one keeps the image.
 			foundFiles = IO.Directory.GetFiles(folderDoveDecomprimo, "*_sfasa.bmp", IO.SearchOption.TopDirectoryOnly)
 			For j = 0 To foundFiles.Length - 1
+				Err.Clear()
 				Immagini.ConvertiInJPG(foundFiles(j))
-				IO.File.Delete(foundFiles(j))
+				If Err.Number = 0 Then IO.File.Delete(foundFiles(j))
 			Next
 
 		Catch ex As Exception

@@ -56,10 +56,11 @@ Partial Public Class frmTermolog
         Dim files = My.Computer.FileSystem.GetFiles(FolderTemp, FileIO.SearchOption.SearchTopLevelOnly, New String() {"*_sfasa.bmp"})
         For Each fileBMP As String In files
             ' If the conversion raises an error, the error is skipped and the bitmap below is
-            ' still deleted.
+            ' kept.
             If System.IO.File.Exists(fileBMP) Then
+                Err.Clear()
                 Strumenti.Immagini.ConvertiInJPG(fileBMP)
-                System.IO.File.Delete(fileBMP)
+                If Err.Number = 0 Then System.IO.File.Delete(fileBMP)
             End If
         Next
 
@@ -85,6 +86,7 @@ Partial Public Class frmTermolog
             ' when the building archive does not exist, so later opens never copy.
             If System.IO.File.Exists(flText) = False Then
                 Dim flInterventi As String = System.IO.Path.Combine(FolderTemp, "ArchivioInterventi_Legge90_" & pEdificio.GUID & ".xml")
+                Dim copieOK As Boolean = True
 
 
                 If System.IO.File.Exists(flInterventi) Then
@@ -94,12 +96,14 @@ Partial Public Class frmTermolog
                         idFileUnità = System.IO.Path.Combine(FolderTemp, idFileUnità)
                         ' Every dwelling gets its own copy of the building-level intervention
                         ' archive, named after that dwelling's GUID.
+                        Err.Clear()
                         FileCopy(flInterventi, idFileUnità)
+                        If Err.Number <> 0 Then copieOK = False
                     Next
 
                 End If
 
-                System.IO.File.WriteAllText(flText, "1")
+                If copieOK Then System.IO.File.WriteAllText(flText, "1")
             End If
 
         End If
