@@ -11,6 +11,8 @@ Partial Public Class frmTermolog
 
 	'vedere se usiamo anche definitivo--------
 
+	Private pCalcoloPreStampaKO As Boolean
+
 
 #Region "STAMPA  *** da deliberazione ***"
 
@@ -385,6 +387,10 @@ Partial Public Class frmTermolog
 
 		'esegue il calcolo Edificio, va benissimo sia che serva UI sia che serva edificio intero
 		ControlloCalcolo_PreStampa_Legge90(GUID)
+		If pCalcoloPreStampaKO Then
+			MsgBox("Errore durante il calcolo: la stampa non è stata generata.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+			Exit Sub
+		End If
 
 		'faccio un array di tutti i file diversi
 		Dim vettoreDocTemplateInput As New List(Of String)
@@ -463,6 +469,9 @@ Partial Public Class frmTermolog
 			' wait cursor showing.
 			Me.Cursor = Cursors.Default
 		End If
+		' The calculation swallows its own errors; a failed one writes no results file, so the print
+		' would have nothing to show.
+		pCalcoloPreStampaKO = Not HoGiaCalcolato_Legge90(GUID)
 	End Sub
 #End Region
 
