@@ -410,6 +410,7 @@ Partial Public Class frmTermolog
         End If
 
         NewAggetto = Nothing
+        frmX.Dispose()
         frmX = Nothing
     End Sub
 
@@ -451,6 +452,7 @@ Partial Public Class frmTermolog
         End If
 
         Temp = Nothing
+        frmX.Dispose()
         frmX = Nothing
     End Sub
     Private Sub Aggetto_Elimina(ByVal nodo As System.Windows.Forms.TreeNode)
@@ -474,7 +476,10 @@ Partial Public Class frmTermolog
 
         ' The database row is deleted first. Then only this node is removed from the tree, without
         ' reloading the whole list.
-        clCollezioneAggetti_11300.Elimina(Programma.Nome_dbRelazioneCorrente(FolderTemp), CInt(nodo.Tag))
+        If Not clCollezioneAggetti_11300.Elimina(Programma.Nome_dbRelazioneCorrente(FolderTemp), CInt(nodo.Tag)) Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         nodo.Remove()
     End Sub
 
