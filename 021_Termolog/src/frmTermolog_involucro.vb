@@ -228,7 +228,6 @@ Partial Public Class frmTermolog
                 flagSupera_numStruture = True
             Case 2 'tutto
         End Select
-        flagSupera_numStruture = False
 
 
         Dim elencoStruttureConsigliate As Dictionary(Of TERMOLOG.Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS, List(Of Integer)) = Nothing
@@ -533,8 +532,8 @@ Partial Public Class frmTermolog
                             End If
                             '===================================================================
                             If elencoStruttureConsigliate IsNot Nothing Then
-                                If elencoStruttureConsigliate.ContainsKey(CType(nrUIRisultati, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS)) Then
-                                    If elencoStruttureConsigliate(CType(nrUIRisultati, Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS)).Contains(str.id) Then
+                                If elencoStruttureConsigliate.ContainsKey(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO) Then
+                                    If elencoStruttureConsigliate(Archivi.Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_SOFFITTO).Contains(str.id) Then
                                         Continue For
                                     End If
                                 End If
