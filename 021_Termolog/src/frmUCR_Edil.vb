@@ -635,12 +635,11 @@ Public Class frmUCR_Edil
                 If File.Exists(fileDest) Then
                     File.Delete(fileDest)
                 End If
+                'aggiungo il numero di pagina
+                GestoreTxtControl.aggiungiNumeroDiPagina(txtApp)
                 GestoreTxtControl.SalvaFile(txtApp, fileDest)
 
                 frmStatus.Avanza(1)
-
-                'aggiungo il numero di pagina
-                GestoreTxtControl.aggiungiNumeroDiPagina(txtApp)
 
                 If Err.Description <> "" Then
                     ' se si verifica un errore possibile registrarlo nel file
