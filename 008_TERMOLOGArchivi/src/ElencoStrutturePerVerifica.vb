@@ -1779,8 +1779,11 @@ Public Class ElencoStrutturePerVerifica
                                 trasmAbsoluto = CSng(Math.Round(trasmAbsoluto, 3))
                                 ' Example: U 0.25, AreaNetta 8, shared by 2 structures, btrx 0.9
                                 ' gives 0.25*8/2*0.9 = 0.9. The btrx is applied here even when the
-                                ' caller passed conBtrx False.
-                                SommatoriaPonti += (trasmAbsoluto * disp.AreaNetta) / consid * DizionarioBtrx.Item(disp.IDDispersione)
+                                ' caller passed conBtrx False. A btrx of 0 counts as 1, as for the
+                                ' structures.
+                                Dim btrx As Double = DizionarioBtrx.Item(disp.IDDispersione)
+                                If btrx = 0.0 Then btrx = 1.0
+                                SommatoriaPonti += (trasmAbsoluto * disp.AreaNetta) / consid * btrx
                             End If
                         End If
                     Next

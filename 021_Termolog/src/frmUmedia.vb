@@ -715,6 +715,7 @@ Public Class frmUmedia
                                     elPonte.U = U
                                     ' btr,x is taken from the first occurrence of the bridge.
                                     elPonte.Btrx = DizionarioBtrx(dispPon.IDDispersione)
+                                    If elPonte.Btrx = 0 Then elPonte.Btrx = 1
                                     elementoVerifica.Ponti.Add(elPonte)
                                 End If
 
