@@ -397,6 +397,7 @@ Partial Public Class frmView
 
     Private Sub RibbonControl1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles RibbonControl1.DragDrop
         ' Dropping anything onto the ribbon starts sharing. The dragged data is not read here.
+        TabCloud.StopPulse()
         btnCondividi.RaiseClick(eEventSource.Code)
     End Sub
 
