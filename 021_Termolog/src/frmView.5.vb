@@ -277,9 +277,9 @@ Partial Public Class frmView
 
     ''' <summary>
     ''' Draws a structure's thumbnail into the images folder only when the id is positive and no
-    ''' file exists yet. It returns True only when it reaches the save, which tells the caller to
-    ''' add a new image. The bitmap takes the current ImageList1.ImageSize, so the size must be set
-    ''' before this is called.
+    ''' file exists yet. It returns True only when the structure loads and the save succeeds, which
+    ''' tells the caller to add a new image. The bitmap takes the current ImageList1.ImageSize, so
+    ''' the size must be set before this is called.
     ''' </summary>
     Private Function DisegnaStruttura_Opaca(ByVal id As Long) As Boolean
         On Error Resume Next
@@ -308,8 +308,14 @@ Partial Public Class frmView
         [dO].Colore = Color.Gray
         [dO].OverRideColor = False
         [dO].Disegna(g, New Rectangle(0, 0, maxL, maxH), 0.75, False, False)
-        bm.Save(IO.Path.Combine(Programma.Folder_Immagini, "opaca-" & id & ".bmp"))
-        Return True
+        g.Dispose()
+        ' An empty Tipo means the structure did not load and nothing was drawn, so no blank
+        ' thumbnail is saved.
+        Dim disegnata As Boolean = ([dO].Tipo <> "")
+        Err.Clear()
+        If disegnata Then bm.Save(IO.Path.Combine(Programma.Folder_Immagini, "opaca-" & id & ".bmp"))
+        bm.Dispose()
+        Return disegnata AndAlso Err.Number = 0
     End Function
 
 
@@ -443,11 +449,10 @@ Partial Public Class frmView
                 itm.Text = lstFinestre(i).Nome & vbCrLf & "U=" & Format(lstFinestre(i).U, FormatU) & " "
             End If
 
-            ' ImageIndex is the file's position in filePBM. This matches the ImageList only
-            ' because every file was added in that same order.
+            ' ImageKey is the file's name, which is the key it was added under in the ImageList.
             For j = 0 To filePBM.Count - 1
                 If System.IO.Path.GetFileName(filePBM(j)) = "fin-" & lstFinestre(i).Id.ToString & ".bmp" Then
-                    itm.ImageIndex = j
+                    itm.ImageKey = System.IO.Path.GetFileName(filePBM(j))
                     Exit For
                 End If
             Next
@@ -508,10 +513,15 @@ Partial Public Class frmView
 
         Dim DisFinestra As New Archivi.Elementi.FinestraPerDisegno(CInt(id), nomeDB, progettoCorrente, folderTemp)
         DisFinestra.disegna(g, maxL, maxH, False, False, True)
+        ' Another Id means the window did not load and nothing was drawn, so no blank thumbnail
+        ' is saved.
+        Dim disegnata As Boolean = (DisFinestra.Id = id)
 
         DisFinestra = Nothing
 
-        bm.Save(IO.Path.Combine(Programma.Folder_Immagini, "fin-" & id & ".bmp"))
+        g.Dispose()
+        If disegnata Then bm.Save(IO.Path.Combine(Programma.Folder_Immagini, "fin-" & id & ".bmp"))
+        bm.Dispose()
     End Sub
 
 End Class
