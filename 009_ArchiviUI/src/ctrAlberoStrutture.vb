@@ -254,7 +254,7 @@ Public Class ctrAlberoStrutture
 
                 Dim G As New System.Windows.Forms.ListViewGroup(elementiPonti(j).Categoria.ToUpper, elementiPonti(j).Categoria.ToUpper)
 
-                If Not Me.ListView1.Groups.Contains(G) Then
+                If Me.ListView1.Groups(G.Name) Is Nothing Then
                     Me.ListView1.Groups.Add(G)
                 End If
             Next

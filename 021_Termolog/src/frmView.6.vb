@@ -83,7 +83,7 @@ Partial Public Class frmView
 
         For i As Integer = 0 To oPonti.Count - 1
             Dim gp As New ListViewGroup(oPonti(i).Categoria.ToUpper, oPonti(i).Categoria.ToUpper)
-            If ListView1.Groups.Contains(gp) = False Then
+            If ListView1.Groups(gp.Name) Is Nothing Then
                 ListView1.Groups.Add(gp)
             End If
         Next
