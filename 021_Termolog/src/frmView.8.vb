@@ -14,7 +14,7 @@ Partial Public Class frmView
     ''' </summary>
     Private Sub Duplica()
         ' Any runtime error skips to the next statement. With nothing selected, the ID read fails
-        ' and IDStruttura stays 0, so the copy is attempted with ID 0.
+        ' and IDStruttura stays 0, so the copy is attempted with ID 0 on every tab except fuels.
         On Error Resume Next
         Dim IDStruttura As Integer
 
@@ -96,12 +96,13 @@ Partial Public Class frmView
                     MostraElementiArchivio(x.IDStruttura)
                 End If
             Case TabPONTI.Name
-                Dim x As New frm_Ponte2(progettoCorrente, IDStruttura, LavoroSuArchivio, False, folderTemp, False)
-                ' The bridge editor opens only when Duplica returns True.
-                If x.Duplica() Then x.ShowDialog(Me)
-                If x.HoRegistrato_Cancellato_Qualcosa Then
-                    MostraElementiArchivio(CInt(x.IDPonte))
-                End If
+                Using x As New frm_Ponte2(progettoCorrente, IDStruttura, LavoroSuArchivio, False, folderTemp, False)
+                    ' The bridge editor opens only when Duplica returns True.
+                    If x.Duplica() Then x.ShowDialog(Me)
+                    If x.HoRegistrato_Cancellato_Qualcosa Then
+                        MostraElementiArchivio(CInt(x.IDPonte))
+                    End If
+                End Using
             Case TabPRECALCOLATE.Name
                 Using x As New frm_Precalcolate(IDStruttura, LavoroSuArchivio, Me, False, ctr, frmTermolog.E_QUALE_STRUTTURA.E_PARETE, -1, "")
                     x.Mostra()
@@ -120,6 +121,7 @@ Partial Public Class frmView
             Case TabCOMBUSTIBILI.Name
                 'torno positivo
                 IDStruttura = Math.Abs(IDStruttura)
+                If IDStruttura = 0 Then Exit Sub
 
                 Dim CC As New clCombustibile
                 CC.readFromDB(IDStruttura, Nothing)
