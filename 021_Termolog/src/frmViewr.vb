@@ -108,6 +108,7 @@ Public Class frmViewr
 
     Private Sub ListView1_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles ListView1.ItemSelectionChanged
         On Error Resume Next
+        If Not e.IsSelected Then Exit Sub
         Dim sFile As String = CStr(e.Item.Tag)
         ' This event also fires for the item being deselected; comparing with the current name
         ' avoids reloading a file that is already shown.
