@@ -42,7 +42,9 @@ Public Class frmWizardComputo
 
     Public Sub mostra()
 
-        On Error Resume Next
+        On Error GoTo errore
+
+        ButtonX1.Enabled = True
 
 
         If cmbListino.SelectedIndex = -1 Then
@@ -75,6 +77,10 @@ Public Class frmWizardComputo
             ctrDomande.new_load(xlsFile)
             ctrDomande.mostra()
         End If
+        Exit Sub
+errore:
+        ButtonX1.Enabled = False
+        MessageBox.Show(Err.Description)
     End Sub
 
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
