@@ -384,6 +384,7 @@ Public Class frmWizard_ImportaXMLv5
             CreaImmaginiAPE(Importatore.estraiRisultati())
             e.Result = True
         End If
+        If CType(sender, System.ComponentModel.BackgroundWorker).CancellationPending Then e.Cancel = True
     End Sub
     ''' <summary>
     ''' The outcome is checked in this order: cancellation closes silently, a failed import shows a
