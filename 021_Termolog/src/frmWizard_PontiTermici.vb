@@ -103,9 +103,9 @@ Public Class frmWizard_PontiTermici
             txtn.Value = "1"
         End If
 
-        ' CInt rounds, so a length below 0.5 also becomes 1. Empty or non-numeric text leaves d at
+        ' CSng keeps the fraction, so only a length of zero or less becomes 1. Empty or non-numeric text leaves d at
         ' 0, because On Error Resume Next skips the assignment, and that text is replaced too.
-        Dim d As Single = CInt(txtl.Text)
+        Dim d As Single = CSng(txtl.Text)
         If (d <= 0) Then
             txtl.Text = "1"
         End If
@@ -527,6 +527,7 @@ vai:
         ' values are kept. Floor and balcony lengths are never proposed here.
         If dimensione <= 0 Then Me.txtLAngoloInterno.Text = h.ToString("N2")
 
+        dimensione = 0
         dimensione = CDbl(Me.txtLAngoloEsterno.Text)
         If dimensione <= 0 Then Me.txtLAngoloEsterno.Text = h.ToString("N2")
 
