@@ -581,6 +581,7 @@ Partial Public Class frmWizard_PontiTermiciGrafici
         Else
             Dim win As New frm_Ponte2(ClGlobal.prog, 0, True, False, ClGlobal.folderTemp, True)
             win.ShowDialog()
+            win.Dispose()
         End If
 
         ' Reloading the catalogue rebuilds every list and selects its first entry. Any choice made
