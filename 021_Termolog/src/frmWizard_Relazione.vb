@@ -9,20 +9,28 @@ Public Class frmWizard_Relazione
     End Sub
 
     Private Sub CtrRelazione_Wizard1_Crea() Handles CtrRelazione_Wizard1.Crea
-        On Error Resume Next
+        On Error GoTo ErroreGenera
 
         ' Set before closing so FormClosing sees OK and skips the confirmation prompt.
         Me.DialogResult = Windows.Forms.DialogResult.OK
         CtrRelazione_Wizard1.Genera()
         Me.Close()
+        Exit Sub
+ErroreGenera:
+        Me.DialogResult = Windows.Forms.DialogResult.None
+        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
     End Sub
 
     Private Sub frmWizard_Relazione_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
-        On Error Resume Next
+        On Error GoTo ErroreCaricamento
         CtrRelazione_Wizard1.New_Load()
         Me.CtrRelazione_Wizard1.Wizard1.HeaderImage = My.Resources.wizard_ape_24
         Me.CtrRelazione_Wizard1.Wizard1.HeaderImageVisible = True
         Me.CtrRelazione_Wizard1.Wizard1.HeaderImageAlignment = DevComponents.DotNetBar.eWizardTitleImageAlignment.Right
+        Exit Sub
+ErroreCaricamento:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+        Me.Close()
     End Sub
 
     Private Sub frm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
