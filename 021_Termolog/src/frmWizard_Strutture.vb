@@ -28,9 +28,15 @@ Public Class frmWizard_Strutture
     Private Sub CtrStrutture_Wizard1_Crea() Handles CtrStrutture_Wizard1.Crea
         On Error Resume Next
 
+        CtrStrutture_Wizard1.Genera()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+            Err.Clear()
+            Exit Sub
+        End If
+
         ' Set before closing so FormClosing skips the confirmation prompt.
         Me.DialogResult = Windows.Forms.DialogResult.OK
-        CtrStrutture_Wizard1.Genera()
         Me.Close()
     End Sub
 
