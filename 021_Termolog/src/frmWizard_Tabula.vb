@@ -147,6 +147,7 @@ Public Class frmWizard_Tabula
                         WorkerImportazione.WorkerSupportsCancellation = True
                     End If
                     ctrWizard_OCRSelPagina1_CaricamentoIniziato()
+                    Timer.Start()
                     WorkerImportazione.RunWorkerAsync()
                 Else
                     Me.DT = Me.pDTExt
@@ -427,6 +428,11 @@ Public Class frmWizard_Tabula
         PanelOCR.Visible = True
         PanelOCR2.Visible = True
 
+        Timer.Stop()
+    End Sub
+
+    Private Sub frmWizard_Tabula_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' A closed form keeps no running timer, so the tick never reaches its disposed panels.
         Timer.Stop()
     End Sub
 
