@@ -357,8 +357,8 @@ Partial Public Class frm_Finestra
         If txtg_gl_n.Text <> "" Then
             coeffTrasmSolare.g_gl_n = txtg_gl_n.Text
         Else
-            ' An empty field is stored as 0, not -1.
-            coeffTrasmSolare.g_gl_n = 0
+            ' -1 marks a missing solar factor, apart from a real 0.
+            coeffTrasmSolare.g_gl_n = -1
         End If
 
         Return coeffTrasmSolare
