@@ -294,7 +294,9 @@ Partial Public Class frm_Finestra
                 txtCodice.Text = frm.Codice
                 cmbDisperdeVerso.Text = frm.Verso
                 MakeModify = frm.Modifica
+                frm.Dispose()
             Else
+                frm.Dispose()
                 ' A cancelled dialog returns Nothing, and nothing has been written yet.
                 Return Nothing
             End If
@@ -369,8 +371,10 @@ Partial Public Class frm_Finestra
             TERMOLOG.Archivi.ctrCloud.SincronizzaElemento_Elimina(TERMOLOG.Archivi.Elementi.clCollezioneFinestre.RetrieveElemento(IDStruttura))
         End If
         ' The cloud deletion has to run first: RetrieveElemento looks the element up by
-        ' IDStruttura, and that record is removed on the next line.
+        ' IDStruttura, and that record is removed by the call below.
+        Err.Clear()
         TERMOLOG.Archivi.Elementi.Finestra.EliminaFinestraFromID(Me.nomeDb, IDStruttura)
+        If Err.Number <> 0 Then Return False
 
         HoRegistrato_Cancellato_Qualcosa = True
         ' Dispersion table rows are removed only when working inside a project and the window is
@@ -409,6 +413,8 @@ Partial Public Class frm_Finestra
         stamp = Nothing
 
         imgOutput.Save(Path.Combine(Folder_Immagini(), String.Format("fin-{0}.bmp", IDStruttura.ToString)))
+        g.Dispose()
+        imgOutput.Dispose()
 
     End Sub
 

@@ -76,7 +76,9 @@ Partial Public Class frm_FinestraNew
                txtCodice.Text = FormDuplica.Codice
                Me.cmbDisperdeVerso.Text = FormDuplica.Verso
                ModificaDopoDuplicazione = FormDuplica.Modifica
+               FormDuplica.Dispose()
            Else
+               FormDuplica.Dispose()
                Exit Function
            End If
 
@@ -155,7 +157,9 @@ Partial Public Class frm_FinestraNew
            Archivi.ctrCloud.SincronizzaElemento_Elimina(elemento)
        End If
 
+       Err.Clear()
        Libreria.Archivi.Elementi.Finestra.EliminaFinestraFromID(nomeDb, IDStruttura)
+       If Err.Number <> 0 Then Return False
 
        HoRegistrato_Cancellato_Qualcosa = True
 
