@@ -282,13 +282,16 @@ Partial Public Class frm_Finestra
         ' Refresh repaints the panel at once rather than waiting for the next paint cycle.
         Me.PanelVerifiche.Refresh()
     End Sub
+    Private ReadOnly toolTpVerificaU As New Syncfusion.Windows.Forms.Tools.ToolTipInfo
+    Private ReadOnly fontToolTpHeader As New Font("Segoe UI", 8.0!, FontStyle.Bold)
+    Private ReadOnly fontToolTpBody As New Font("Segoe UI", 8.0!)
     Private Sub AggiornaToolTipVerificaU()
         On Error Resume Next
-        Dim toolTp As New Syncfusion.Windows.Forms.Tools.ToolTipInfo
-        toolTp.Header.Font = New Font("Segoe UI", 8.0!, FontStyle.Bold)
+        Dim toolTp As Syncfusion.Windows.Forms.Tools.ToolTipInfo = Me.toolTpVerificaU
+        toolTp.Header.Font = Me.fontToolTpHeader
         toolTp.Header.Text = My.Resources.Trasmittanza_limite
         toolTp.BackColor = Color.WhiteSmoke
-        toolTp.Body.Font = New Font("Segoe UI", 8.0!)
+        toolTp.Body.Font = Me.fontToolTpBody
         ' The last arguments tell the tooltip text whether the archive database is in use.
         toolTp.Body.Text = LimitiENormative.ToolTipVerificaU(Me.cmbLimiti.Text, Me.nomeDb = Termolog.Strumenti.Programma.Nome_db, True)
         Me.SuperToolTip1.SetToolTip(Me.PanelVerifiche, toolTp)
@@ -387,11 +390,11 @@ Partial Public Class frm_Finestra
             ' With the archive database, the legal check needs a year and a chosen municipality,
             ' and stops drawing without them.
             If Me.nomeDb = Programma.Nome_db Then
-                If Me.cmbAnno.Text = "" Then Exit Sub
-                If Me.pIndiceZonaComune = -1 Then Exit Sub
+                If Me.cmbAnno.Text = "" Then FormatoTestoRigaInferiore.Dispose() : Exit Sub
+                If Me.pIndiceZonaComune = -1 Then FormatoTestoRigaInferiore.Dispose() : Exit Sub
             End If
             ' No corrected Uw means no legal row. The value compared is still txtUw.
-            If Me.txtUw_corretta.Text = "" Then Exit Sub
+            If Me.txtUw_corretta.Text = "" Then FormatoTestoRigaInferiore.Dispose() : Exit Sub
             u_limite = Me.CalcolaULimiteRispettoAllaForm
 
             If Termolog.Strumenti.Programma.VersioneDEMO = True Then
@@ -471,9 +474,8 @@ Partial Public Class frm_Finestra
         ' When nomeDb matches Programma.Nome_db, the year, zone and limit set come from the form's
         ' selectors; otherwise from progettoCorrente.
         If Me.nomeDb = Termolog.Strumenti.Programma.Nome_db Then
-            ' Only the year selects the limits. The string is parsed with the current culture, so
-            ' it reads as 15 June only under a day-first date format.
-            Dim dat As Date = "15/06/" & Me.cmbAnno.Text
+            ' Only the year selects the limits. The date is 15 June of the chosen year.
+            Dim dat As Date = New Date(CInt(Me.cmbAnno.Text), 6, 15)
             strutturaLimite.E_UnaStruttura_Archivio(dat, Me.pIndiceZonaComune, LimitiENormative.GETNomeXML_DaTesto(Me.cmbLimiti.Text))
         Else
             strutturaLimite.E_UnaStruttura_Relazione(Me.progettoCorrente, Me.progettoCorrente.DataDIA, "")
@@ -493,7 +495,7 @@ Partial Public Class frm_Finestra
         strutturaLimite.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Finestra
         strutturaLimite.Verso = ClGlobal.VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text)
         If Me.nomeDb = Termolog.Strumenti.Programma.Nome_db Then
-            Dim dat As Date = "15/06/" & Me.cmbAnno.Text
+            Dim dat As Date = New Date(CInt(Me.cmbAnno.Text), 6, 15)
             strutturaLimite.E_UnaStruttura_Archivio(dat, Me.pIndiceZonaComune, "Detrazioni superbonus")
         Else
             strutturaLimite.E_UnaStruttura_Relazione(Me.progettoCorrente, Me.progettoCorrente.DataDIA, "Detrazioni superbonus")

@@ -37,7 +37,7 @@ Partial Public Class frm_Finestra
         If (nomeDb = Programma.Nome_db) Then
 
             'ARCHIVIO PROGETTO
-            Dim data As Date = CDate("15/06/" & cmbAnno.Text)
+            Dim data As Date = New Date(CInt(cmbAnno.Text), 6, 15)
 
             Dim nomeXML_limiti As String = LimitiENormative.GETNomeXML_DaTesto(cmbLimiti.Text)
             uLimite.E_UnaStruttura_Archivio(data, pIndiceZonaComune, nomeXML_limiti)

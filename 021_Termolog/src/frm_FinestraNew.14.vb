@@ -448,7 +448,7 @@ Partial Public Class frm_FinestraNew
         If nomeDb = Programma.Nome_db Then
             ' The archive form only has a year, so a fixed day in that year serves as the
             ' reference date for the limits.
-            Dim Data As Date = "15/06/" & cmbAnno.Text
+            Dim Data As Date = New Date(CInt(cmbAnno.Text), 6, 15)
             strutturaCorrente.E_UnaStruttura_Archivio(Data, pIndiceZonaComune, LimitiENormative.GETNomeXML_DaTesto(cmbLimiti.Text))
         Else
             ' The project form uses the project's own DIA date and town.
@@ -480,7 +480,7 @@ Partial Public Class frm_FinestraNew
         strutturaCorrente.Verso = VERSO_DaStringaAEnum(Me.cmbDisperdeVerso.Text)
 
         If nomeDb = Programma.Nome_db Then
-            Dim Data As Date = "15/06/" & cmbAnno.Text
+            Dim Data As Date = New Date(CInt(cmbAnno.Text), 6, 15)
             strutturaCorrente.E_UnaStruttura_Archivio(Data, pIndiceZonaComune, "Detrazioni superbonus")
         Else
             strutturaCorrente.E_UnaStruttura_Relazione(progettoCorrente, progettoCorrente.DataDIA, "Detrazioni superbonus")
@@ -511,7 +511,7 @@ Partial Public Class frm_FinestraNew
         strutturaCorrente.Verso = VERSO_DaStringaAEnum(versoVetro)
 
         If nomeDb = Programma.Nome_db Then
-            Dim Data As Date = "15/06/" & cmbAnno.Text
+            Dim Data As Date = New Date(CInt(cmbAnno.Text), 6, 15)
             strutturaCorrente.E_UnaStruttura_Archivio(Data, pIndiceZonaComune, LimitiENormative.GETNomeXML_DaTesto(cmbLimiti.Text))
         Else
             strutturaCorrente.E_UnaStruttura_Relazione(progettoCorrente, progettoCorrente.DataDIA, "")
