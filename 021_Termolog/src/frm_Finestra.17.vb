@@ -32,7 +32,7 @@ Partial Public Class frm_Finestra
         Dim frmEl As New frm_Finestra_ScegloDaElenco()
 
 
-        If frmEl.ShowDialog() Then
+        If frmEl.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
 
             Dim elencoIdDaCopiare As List(Of Integer) = frmEl.Attive
@@ -97,6 +97,7 @@ Partial Public Class frm_Finestra
 
 
         End If
+        frmEl.Dispose()
 
     End Sub
 
