@@ -354,7 +354,7 @@ Partial Public Class frm_Finestra
             GGL_Attuale = CDbl(txtg_gl_n.Text)
         End If
 
-        CtrFinestraSchermature1.New_Load(cmbTipoSchermaturaSolare.SelectedIndex, LAST_testoSchermatureMobili, uG, CDbl(txtg_gl_n.Text))
+        CtrFinestraSchermature1.New_Load(cmbTipoSchermaturaSolare.SelectedIndex, LAST_testoSchermatureMobili, uG, GGL_Attuale)
         aggiornaCampi()
     End Sub
 
