@@ -292,6 +292,7 @@ Partial Public Class frm_Finestra
 
         Dim Frm As New frmView(nomeDb, Edificio, progettoCorrente, frmView.ETIPOSTRUTTURA.VETRI, Me, foldertemp)
         Frm.ShowDialog()
+        Frm.Dispose()
         Frm = Nothing
         ' rileggo i vetri
         clDati.AggiornaStrutture(ClGlobal.folderTemp, ClGlobal.prog, Nothing)

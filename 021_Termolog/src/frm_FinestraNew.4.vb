@@ -394,6 +394,7 @@ Partial Public Class frm_FinestraNew
         On Error Resume Next
         Dim F As New frmView(nomeDb, Edificio, progettoCorrente, frmView.ETIPOSTRUTTURA.VETRI, Me, foldertemp)
         F.ShowDialog()
+        F.Dispose()
         F = Nothing
         TERMOLOG.Archivi.clDati.AggiornaStrutture(ClGlobal.folderTemp, ClGlobal.prog, Nothing)
         ' Refilling the combo after the structures reload loses its text, so the text is saved
