@@ -168,8 +168,8 @@ Partial Class frm_Finestra
         On Error Resume Next
 
         ' The texts are converted to Double implicitly. If a text is not numeric, On Error Resume
-        ' Next skips the assignment and tau stays 0. For example, a ratio of 0.50 and g_gl_n of
-        ' 0.80 give tau_ON 0.40.
+        ' Next skips the assignment and no schedule is written. For example, a ratio of 0.50 and
+        ' g_gl_n of 0.80 give tau_ON 0.40.
         Dim tau_ON As Double
         ' Index 0 is the first shading type added in CaricaCombo. Only for it is tau_ON the ratio
         ' times g_gl_n; every other type takes the ggl_sh_b value directly.
@@ -180,6 +180,7 @@ Partial Class frm_Finestra
         End If
         ' tau_OFF is the bare glazing value, with no shading factor applied.
         Dim tau_OFF As Double = txtg_gl_n.Text
+        If Err.Number <> 0 Then Exit Sub
         If soloCorrente Then
             txtSchedule_TauON.Text = Format(tau_ON, "#,##0.00")
             txtSchedule_TauOFF.Text = Format(tau_OFF, "#,##0.00")
