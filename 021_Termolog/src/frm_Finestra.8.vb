@@ -237,7 +237,7 @@ Partial Public Class frm_Finestra
                                 ' The moving-shading editor opens only when shading is expected
                                 ' and no shading description has been stored.
                                 LinkLabelPrimoSecondo_GEOMETRIA.Tag = 1
-                                mostraDati_COEFF_TRASM_SOLARE(False)
+                                mostraDati_COEFF_TRASM_SOLARE(True)
                                 TabControl1.SelectedIndex = 3
                                 MsgBox(My.Resources.E_necessario_indicare_le_carat, vbExclamation, My.Resources.Attenzione)
                                 Mostra_frm_Finestra_SchermatureMobili()
@@ -328,9 +328,9 @@ Partial Public Class frm_Finestra
 
 
     ''' <summary>
-    ''' Saves only after controlliCampi succeeds and the name is unique. Because of On Error Resume
-    ''' Next, an error inside RegistraFinestra or DisegnaThumb does not stop execution, and True is
-    ''' still returned.
+    ''' Saves only after controlliCampi succeeds and the name is unique. False is returned when
+    ''' RegistraFinestra does not write the window; an error inside DisegnaThumb does not stop
+    ''' execution.
     ''' </summary>
     Private Function ModificaFinestra() As Boolean
 
@@ -356,7 +356,8 @@ Partial Public Class frm_Finestra
             End If
 
             'Effettua effettivamente la registrazione della struttura
-            RegistraFinestra()
+            Dim registrata As Boolean = RegistraFinestra()
+            If Not registrata Then Return False
 
             ' Disegna thumbnail su DB
             DisegnaThumb()

@@ -292,7 +292,7 @@ Partial Class frm_Finestra
             Else
                 ' Forces a new record and a new GUID in RegistraFinestra.
                 istanzaFinestra.Id = 0
-                RegistraFinestra()
+                If Not RegistraFinestra() Then Return False
                 DisegnaThumb()
                 butDuplica.Enabled = True
                 butElimina.Enabled = True
@@ -303,7 +303,7 @@ Partial Class frm_Finestra
     End Function
 
     '- REGISTRAZIONE
-    Private Sub RegistraFinestra()
+    Private Function RegistraFinestra() As Boolean
         ' On Error Resume Next
 
         '- nuova struttura
@@ -485,7 +485,7 @@ Partial Class frm_Finestra
             Next i
         End If
 
-        istanzaFinestra.writeOnDB(nomeDb, False, False, False, Nothing)
+        RegistraFinestra = istanzaFinestra.writeOnDB(nomeDb, False, False, False, Nothing)
 
         Dim NuovoElemento As Boolean = IDStruttura = 0
 
@@ -517,7 +517,7 @@ Partial Class frm_Finestra
             CtrDocs1.Registra()
         End If
 
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Perimetro esterno divided by 100, with a fallback when it is zero.
