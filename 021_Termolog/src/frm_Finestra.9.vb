@@ -324,6 +324,7 @@ Partial Class frm_Finestra
 
         istanzaFinestra.Nome = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtNome.Text, False)
         istanzaFinestra.Codice = txtCodice.Text
+        If istanzaFinestra.Codice = "" Then istanzaFinestra.Codice = "SER_" & istanzaFinestra.GUID
 
         istanzaFinestra.siTrasmVetro = chkVerificaGgl.Checked
         istanzaFinestra.Riciclata = chkRiuso.Checked

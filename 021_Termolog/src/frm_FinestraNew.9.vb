@@ -311,6 +311,7 @@ Partial Public Class frm_FinestraNew
 
         istanzaFinestra.Nome = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(txtNome.Text, False)
         istanzaFinestra.Codice = txtCodice.Text
+        If (istanzaFinestra.Codice = "") Then istanzaFinestra.Codice = "SER_" + istanzaFinestra.GUID
 
         istanzaFinestra.siTrasmVetro = chkVerificaGgl.Checked
         istanzaFinestra.Riciclata = chkRiuso.Checked
