@@ -441,8 +441,7 @@ Partial Public Class frm_Finestra
 
         Dim primoOK As Boolean = False, secondoOK As Boolean = False
 
-        ' If the first half is incomplete, no calculation runs, and the fields below show the U
-        ' values already held by the instance.
+        ' If the first half is incomplete, no calculation runs.
         If istanzaFinestra.primoGeometria.Ag > 0 And
            istanzaFinestra.primoGeometria.Af > 0 And
            istanzaFinestra.primoGeometria.lg > 0 And
@@ -486,6 +485,16 @@ Partial Public Class frm_Finestra
 
             End If
 
+        End If
+
+        ' Final values entered by the user stay in the boxes; calculated ones are cleared when the
+        ' calculation cannot run.
+        If Not chkIndicatiDallUtente_ValoriFinali.Checked And (Not primoOK Or (istanzaFinestra.Doppio And Not secondoOK)) Then
+            SvuotaTxt_U()
+            txtSchedule_UwOFF.Text = ""
+            txtSchedule_UwON.Text = ""
+            AggiornaVerificaTrasmittanza()
+            Exit Sub
         End If
 
         txtUw_Primo.Text = Format(istanzaFinestra.UW1, "#,##0.000")

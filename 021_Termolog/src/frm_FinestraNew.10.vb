@@ -56,6 +56,12 @@ Partial Public Class frm_FinestraNew
             sf.LineAlignment = StringAlignment.Center
 
             canvas.DrawString(My.Resources.Resources.Anteprima_non_disponibile, Font, Brushes.Gray, canvas.VisibleClipBounds.Width / 2, canvas.VisibleClipBounds.Height / 2, sf)
+            sf.Dispose()
+            f.Dispose()
+            pGuida.Dispose()
+            penNero.Dispose()
+            pennello.Dispose()
+            brushColore.Dispose()
             Exit Sub
         End If
 
@@ -72,7 +78,14 @@ Partial Public Class frm_FinestraNew
         minimoRettangolo = Archivi.Elementi.Finestra.Geometria_GetIngombro(geometria)
 
         ' A zero-width envelope would make proporzione divide by zero, so nothing is drawn.
-        If minimoRettangolo.Width = 0 Then Exit Sub
+        If minimoRettangolo.Width = 0 Then
+            f.Dispose()
+            pGuida.Dispose()
+            penNero.Dispose()
+            pennello.Dispose()
+            brushColore.Dispose()
+            Exit Sub
+        End If
 
         ' Top is forced to 0, so vertical placement is measured from the geometry origin. The left
         ' offset is kept.
@@ -158,6 +171,7 @@ Partial Public Class frm_FinestraNew
         [dim] = (x2(x2.Count - 1) - x2(0)) / proporzione
         canvas.DrawString([dim].ToString("0"), f, Brushes.Black, (x2(0) + x2(x2.Count - 1)) / 2, YInizio + segnoQuotatura, strFormat)
 
+        strFormat.Dispose()
         strFormat = New StringFormat
         XInizio = x2(0) - padding
         strFormat.LineAlignment = StringAlignment.Center
@@ -193,6 +207,8 @@ Partial Public Class frm_FinestraNew
         penNero.Dispose()
         strFormat.Dispose()
         pGuida.Dispose()
+        pennello.Dispose()
+        brushColore.Dispose()
     End Sub
 
     ''' <summary>
@@ -323,7 +339,17 @@ Partial Public Class frm_FinestraNew
 
         End If
 
-        ' The boxes are filled from the instance whether or not a calculation ran in this call.
+        ' Final values entered by the user stay in the boxes; calculated ones are cleared when the
+        ' calculation cannot run.
+        If Not chkIndicatiDallUtente_ValoriFinali.Checked And ((Not geometriaPrimoOk) Or (istanzaFinestra.Doppio And Not geometriaSecondoOk)) Then
+            SvuotaTxt_U()
+            frmFinestraSchedule1.txtSchedule_UwOFF.Text = ""
+            frmFinestraSchedule1.txtSchedule_UwON.Text = ""
+            AggiornaVerificaTrasmittanza()
+            Exit Sub
+        End If
+
+        ' The boxes are filled from the instance once the checks above have passed.
         txtUw_Primo.Text = Format(istanzaFinestra.UW1, "#,##0.000")
         txtUw_Secondo.Text = Format(istanzaFinestra.UW2, "#,##0.000")
         txtUw.TextBox.Value = istanzaFinestra.Uw
