@@ -283,7 +283,7 @@ Partial Public Class frm_FinestraNew
         If txtg_gl_n.Text <> "" Then
             temp_coeff.g_gl_n = CDbl(txtg_gl_n.Text)
         Else
-            temp_coeff.g_gl_n = 0
+            temp_coeff.g_gl_n = -1
         End If
 
 
