@@ -199,6 +199,9 @@ Partial Public Class frm_FinestraNew
 
        bmp.Save(IO.Path.Combine(Libreria.Strumenti.Programma.Folder_Immagini(), String.Format("fin-{0}.bmp", IDStruttura.ToString)))
 
+       g.Dispose()
+       bmp.Dispose()
+
    End Sub
 
 
