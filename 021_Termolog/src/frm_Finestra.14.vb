@@ -248,9 +248,10 @@ Partial Public Class frm_Finestra
             nomeinit = IO.Path.GetDirectoryName(Me.pctImmagine.Tag)
         End If
         Dim nome As String = TERMOLOG.Strumenti.Programma.ChiediFileImmagine(nomeinit, True)
-        ' A cancelled dialog returns an empty name and keeps the old Tag. The preview then finds
-        ' no file and shows an empty box.
-        If nome <> "" Then Me.pctImmagine.Tag = nome
+        ' A cancelled dialog returns an empty name, which leaves both Tag and the preview on the
+        ' earlier image.
+        If nome = "" Then Exit Sub
+        Me.pctImmagine.Tag = nome
         Me.Immagine_Anteprima(nome)
     End Sub
     Private Sub Immagine_Anteprima(ByVal nome As String)

@@ -171,11 +171,9 @@ Partial Public Class frm_FinestraNew
 
         If FilePiano <> "" Then
             Me.pctImmagine.Tag = FilePiano
+            ' An empty name leaves both the preview and Tag on the earlier image.
+            Immagine_Anteprima(FilePiano)
         End If
-
-        ' This runs even when the dialog returns an empty name. The preview is then cleared, while
-        ' Tag keeps the earlier path.
-        Immagine_Anteprima(FilePiano)
 
     End Sub
 
@@ -226,6 +224,8 @@ Partial Public Class frm_FinestraNew
         ToolTipInfo.BackColor = Color.WhiteSmoke
         ToolTipInfo.Body.Font = New Font("Segoe UI", 8)
         ToolTipInfo.Body.Text = LimitiENormative.ToolTipVerificaU(Me.cmbLimiti.Text, (nomeDb = Programma.Nome_db), True)
+        ToolTipInfo.Header.Font.Dispose()
+        ToolTipInfo.Body.Font.Dispose()
 
     End Sub
 
