@@ -375,7 +375,7 @@ Partial Public Class frm_FinestraNew
 
         Dim frm As New frm_Finestra_ScegloDaElenco
 
-        If frm.ShowDialog() Then
+        If frm.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
             Dim lista As List(Of Integer) = frm.Attive()
             If lista.Count > 0 Then
                 Dim d As Integer
@@ -430,6 +430,7 @@ Partial Public Class frm_FinestraNew
 
             End If
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
