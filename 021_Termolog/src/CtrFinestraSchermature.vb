@@ -190,32 +190,32 @@ Public Class ctrFinestraSchermature
             ' CDbl reads the text with the current culture, while Str always writes "." and puts a
             ' leading space before positive numbers, hence the Trim. For example "0,25" is saved
             ' as "0.25", which Val in Mostra reads back.
-            testoSchermatureMobili += Str(CDbl(txtTau_e_b.Text)).Trim(New Char() {CChar(" ")}) & ";"
+            testoSchermatureMobili += If(IsNumeric(txtTau_e_b.Text), Str(CDbl(txtTau_e_b.Text)).Trim(New Char() {CChar(" ")}), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtTau_e_d.Text) Then
             testoSchermatureMobili += "0" & ";"
         Else
-            testoSchermatureMobili += Str(CDbl(txtTau_e_d.Text)).Trim(New Char() {CChar(" ")}) & ";"
+            testoSchermatureMobili += If(IsNumeric(txtTau_e_d.Text), Str(CDbl(txtTau_e_d.Text)).Trim(New Char() {CChar(" ")}), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtRo_e_b.Text) Then
             testoSchermatureMobili += "0" & ";"
         Else
-            testoSchermatureMobili += Str(CDbl(txtRo_e_b.Text)).Trim(New Char() {CChar(" ")}) & ";"
+            testoSchermatureMobili += If(IsNumeric(txtRo_e_b.Text), Str(CDbl(txtRo_e_b.Text)).Trim(New Char() {CChar(" ")}), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtRo_e_d.Text) Then
             testoSchermatureMobili += "0" & ";"
         Else
-            testoSchermatureMobili += Str(CDbl(txtRo_e_d.Text)).Trim(New Char() {CChar(" ")}) & ";"
+            testoSchermatureMobili += If(IsNumeric(txtRo_e_d.Text), Str(CDbl(txtRo_e_d.Text)).Trim(New Char() {CChar(" ")}), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtAlfa_e_b.Text) Then
             testoSchermatureMobili += "0" & ";"
         Else
-            testoSchermatureMobili += Str(CDbl(txtAlfa_e_b.Text)).Trim(New Char() {CChar(" ")}) & ";"
+            testoSchermatureMobili += If(IsNumeric(txtAlfa_e_b.Text), Str(CDbl(txtAlfa_e_b.Text)).Trim(New Char() {CChar(" ")}), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtAlfa_e_d.Text) Then
             testoSchermatureMobili += "0" & ";"
         Else
-            testoSchermatureMobili += Str(CDbl(txtAlfa_e_d.Text)).Trim(New Char() {CChar(" ")}) & ";"
+            testoSchermatureMobili += If(IsNumeric(txtAlfa_e_d.Text), Str(CDbl(txtAlfa_e_d.Text)).Trim(New Char() {CChar(" ")}), "0") & ";"
         End If
         testoSchermatureMobili += cmbColore.SelectedIndex.ToString & ";"
         testoSchermatureMobili += cmbTrasparenza.SelectedIndex.ToString & ";"

@@ -37,7 +37,7 @@ Partial Public Class frm_FinestraNew
             ' s(4) holds "True" or "False" as written by Boolean.ToString, so the two radios are
             ' set from the same field to opposite values.
             RadioDichiarati.Checked = s(4)
-            RadioRicavati.Checked = Not s(4)
+            RadioRicavati.Checked = Not CBool(s(4))
             ' Val always reads '.' as the decimal separator, matching Str on the writing side, so
             ' stored numbers do not depend on the culture. Format then shows them in the current
             ' culture, e.g. ".35" becomes "0,35" under Italian settings.
@@ -89,32 +89,32 @@ Partial Public Class frm_FinestraNew
             ' CDbl parses in the current culture, and Str writes with '.' and a leading space that
             ' Trim removes. For example, "0,35" under Italian settings gives " .35", which is
             ' stored as ".35".
-            strTesto = strTesto & Str(CDbl(txtTau_e_b.Text)).Trim(" "c) & ";"
+            strTesto = strTesto & If(IsNumeric(txtTau_e_b.Text), Str(CDbl(txtTau_e_b.Text)).Trim(" "c), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtTau_e_d.Text) Then
             strTesto = strTesto & "0;"
         Else
-            strTesto = strTesto & Str(CDbl(txtTau_e_d.Text)).Trim(" "c) & ";"
+            strTesto = strTesto & If(IsNumeric(txtTau_e_d.Text), Str(CDbl(txtTau_e_d.Text)).Trim(" "c), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtRo_e_b.Text) Then
             strTesto = strTesto & "0;"
         Else
-            strTesto = strTesto & Str(CDbl(txtRo_e_b.Text)).Trim(" "c) & ";"
+            strTesto = strTesto & If(IsNumeric(txtRo_e_b.Text), Str(CDbl(txtRo_e_b.Text)).Trim(" "c), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtRo_e_d.Text) Then
             strTesto = strTesto & "0;"
         Else
-            strTesto = strTesto & Str(CDbl(txtRo_e_d.Text)).Trim(" "c) & ";"
+            strTesto = strTesto & If(IsNumeric(txtRo_e_d.Text), Str(CDbl(txtRo_e_d.Text)).Trim(" "c), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtAlfa_e_b.Text) Then
             strTesto = strTesto & "0;"
         Else
-            strTesto = strTesto & Str(CDbl(txtAlfa_e_b.Text)).Trim(" "c) & ";"
+            strTesto = strTesto & If(IsNumeric(txtAlfa_e_b.Text), Str(CDbl(txtAlfa_e_b.Text)).Trim(" "c), "0") & ";"
         End If
         If String.IsNullOrEmpty(txtAlfa_e_d.Text) Then
             strTesto = strTesto & "0;"
         Else
-            strTesto = strTesto & Str(CDbl(txtAlfa_e_d.Text)).Trim(" "c) & ";"
+            strTesto = strTesto & If(IsNumeric(txtAlfa_e_d.Text), Str(CDbl(txtAlfa_e_d.Text)).Trim(" "c), "0") & ";"
         End If
         strTesto = strTesto & cmbColore.SelectedIndex.ToString & ";"
         strTesto = strTesto & cmbTrasparenza.SelectedIndex.ToString & ";"
