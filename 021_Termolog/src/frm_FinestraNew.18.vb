@@ -89,7 +89,9 @@ Partial Public Class frm_FinestraNew
         shadow.DrawShadow(e.Graphics, Me.TableLayoutPanel4, 5, 5)
         ' TableLayoutPanel4's Location is read in this panel's coordinates. Starting one pixel
         ' left and up, with size +1, draws a 1-pixel outline just outside it.
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(240, 240, 240)), Me.TableLayoutPanel4.Location.X - 1, Me.TableLayoutPanel4.Location.Y - 1, Me.TableLayoutPanel4.Width + 1, Me.TableLayoutPanel4.Height + 1)
+        Using p As New Pen(Color.FromArgb(240, 240, 240))
+            e.Graphics.DrawRectangle(p, Me.TableLayoutPanel4.Location.X - 1, Me.TableLayoutPanel4.Location.Y - 1, Me.TableLayoutPanel4.Width + 1, Me.TableLayoutPanel4.Height + 1)
+        End Using
 
     End Sub
 
