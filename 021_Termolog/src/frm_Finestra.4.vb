@@ -236,9 +236,9 @@ Partial Public Class frm_Finestra
             lblSpessoreSopraluce.Visible = True
             txtSpessoreSopraluce.Visible = True
             lblUMSpessoreSopraluce.Visible = True
-            ' The defaults use a comma as decimal separator, so they read as 0.15 only under a
-            ' culture that uses the comma.
-            If txtLambdaSopraluce.Text <= 0 Then txtLambdaSopraluce.Text = "0,15"
+            ' The default conductivity 0.15 is written with the current culture's decimal
+            ' separator.
+            If txtLambdaSopraluce.Text <= 0 Then txtLambdaSopraluce.Text = CStr(0.15)
             If txtSpessoreSopraluce.Text <= 0 Then txtSpessoreSopraluce.Text = "2"
         Else
 
@@ -267,7 +267,7 @@ Partial Public Class frm_Finestra
             lblSpessoreSottoluce.Visible = True
             txtSpessoreSottoluce.Visible = True
             lblUMSpessoreSottoluce.Visible = True
-            If txtLambdaSottoluce.Text <= 0 Then txtLambdaSottoluce.Text = "0,15"
+            If txtLambdaSottoluce.Text <= 0 Then txtLambdaSottoluce.Text = CStr(0.15)
             If txtSpessoreSottoluce.Text <= 0 Then txtSpessoreSottoluce.Text = "2"
         Else
 

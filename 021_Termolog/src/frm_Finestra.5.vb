@@ -154,12 +154,12 @@ Partial Public Class frm_Finestra
             txtSpessoreSottoluce.Text = "2"
         End If
         If chkSopraluce.Checked AndAlso (txtLambdaSopraluce.Text = "" OrElse Not IsNumeric(txtLambdaSopraluce.Text) OrElse txtLambdaSopraluce.Text <= 0) Then
-            ' "0,15" uses a comma decimal separator. It is read as 0.15 by IsNumeric and the <=
-            ' comparison only under a culture that uses the comma.
-            txtLambdaSopraluce.Text = "0,15"
+            ' The default 0.15 is written with the current culture's decimal separator, so
+            ' IsNumeric and the <= comparison read it back as 0.15.
+            txtLambdaSopraluce.Text = CStr(0.15)
         End If
         If chkSottoluce.Checked AndAlso (txtLambdaSottoluce.Text = "" OrElse Not IsNumeric(txtLambdaSottoluce.Text) OrElse txtLambdaSottoluce.Text <= 0) Then
-            txtLambdaSottoluce.Text = "0,15"
+            txtLambdaSottoluce.Text = CStr(0.15)
         End If
 
 

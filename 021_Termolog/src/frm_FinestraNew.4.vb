@@ -343,9 +343,9 @@ Partial Public Class frm_FinestraNew
             lblSpessoreSopraluce.Visible = True
             txtSpessoreSopraluce.Visible = True
             lblUMSpessoreSopraluce.Visible = True
-            ' "0,15" uses a comma as the decimal separator, so it reads as 0.15 only under a
-            ' culture with comma decimals. Thickness defaults to 2.
-            If txtLambdaSopraluce.Text <= 0 Then txtLambdaSopraluce.Text = "0,15"
+            ' The default conductivity 0.15 is written with the current culture's decimal
+            ' separator. Thickness defaults to 2.
+            If txtLambdaSopraluce.Text <= 0 Then txtLambdaSopraluce.Text = CStr(0.15)
             If txtSpessoreSopraluce.Text <= 0 Then txtSpessoreSopraluce.Text = "2"
         Else
             lblLambdaSopraluce.Visible = False
@@ -373,7 +373,7 @@ Partial Public Class frm_FinestraNew
             lblSpessoreSottoluce.Visible = True
             txtSpessoreSottoluce.Visible = True
             lblUMSpessoreSottoluce.Visible = True
-            If txtLambdaSottoluce.Text <= 0 Then txtLambdaSottoluce.Text = "0,15"
+            If txtLambdaSottoluce.Text <= 0 Then txtLambdaSottoluce.Text = CStr(0.15)
             If txtSpessoreSottoluce.Text <= 0 Then txtSpessoreSottoluce.Text = "2"
         Else
             lblLambdaSottoluce.Visible = False
@@ -525,6 +525,7 @@ Partial Public Class frm_FinestraNew
         RadioDichiarati.Enabled = True
         PanelDichiarati.Enabled = RadioDichiarati.Checked
         Label134.Enabled = True
+        lblTipoTenda.Enabled = True
         Panel_SchermaturaTenda.Enabled = True
         Panel_SchermaturaAltro.Enabled = True
 

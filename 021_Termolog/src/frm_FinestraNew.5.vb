@@ -193,13 +193,12 @@ Partial Public Class frm_FinestraNew
         End If
 
         If Me.chkSopraluce.Checked Then
-            ' The default is written with a comma as decimal separator, so it reads as 0.15 only
-            ' under a culture that uses the comma.
-            If Me.txtLambdaSopraluce.Text = "" OrElse IsNumeric(Me.txtLambdaSopraluce.Text) = False OrElse Me.txtLambdaSopraluce.Text <= 0 Then Me.txtLambdaSopraluce.Text = "0,15"
+            ' The default 0.15 is written with the current culture's decimal separator.
+            If Me.txtLambdaSopraluce.Text = "" OrElse IsNumeric(Me.txtLambdaSopraluce.Text) = False OrElse Me.txtLambdaSopraluce.Text <= 0 Then Me.txtLambdaSopraluce.Text = CStr(0.15)
         End If
 
         If Me.chkSottoluce.Checked Then
-            If Me.txtLambdaSottoluce.Text = "" OrElse IsNumeric(Me.txtLambdaSottoluce.Text) = False OrElse Me.txtLambdaSottoluce.Text <= 0 Then Me.txtLambdaSottoluce.Text = "0,15"
+            If Me.txtLambdaSottoluce.Text = "" OrElse IsNumeric(Me.txtLambdaSottoluce.Text) = False OrElse Me.txtLambdaSottoluce.Text <= 0 Then Me.txtLambdaSottoluce.Text = CStr(0.15)
         End If
 
         Geometria_NascondiControlli()
