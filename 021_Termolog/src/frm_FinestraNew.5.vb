@@ -135,7 +135,7 @@ Partial Public Class frm_FinestraNew
             Case 6 : Me.ButEllisse.Image = My.Resources.serr_ellisse_on
             Case 7 : Me.ButOvale.Image = My.Resources.serr_ovale_on
             Case 8 : Me.ButArcoATuttoSesto.Image = My.Resources.serr_arco_on
-            Case 9 : Me.ButArcoSestoAcuto.Image = My.Resources.serr_arco_on
+            Case 9 : Me.ButArcoSestoAcuto.Image = My.Resources.serr_arcoAcuto_on
             ' Height 2 is set to 30 before the defaults run; being positive, it survives them.
             Case 10 : Me.ButArcoSestoRibassato.Image = My.Resources._12_finestra : Me.txtAltezza2.Text = "30"
             Case 11 : Me.ButArcoTriangolare.Image = My.Resources.serr_arciTriangolare_on
