@@ -112,11 +112,17 @@ Partial Public Class frm_Finestra
         End If
 
         Me.Cursor = Cursors.WaitCursor
+        Err.Clear()
         Dim s As New Archivi.Elementi.FinestraPerStampa(IDStruttura, nomeDb, progettoCorrente, False, foldertemp)
         s.stampa(Nothing)
         ' The file name is read before the print object is released.
         Dim fileFinale As String = s.NomeFileFinale
         s = Nothing
+        If Not System.IO.File.Exists(fileFinale) Then
+            Me.Cursor = Cursors.Default
+            MsgBox("Impossibile creare la stampa." & vbCrLf & Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+            Exit Sub
+        End If
         Dim txt As New TextControl
         ' The TextControl is never placed on a form, so its handle is created explicitly before a
         ' file is loaded into it.

@@ -165,12 +165,17 @@ Partial Public Class frm_FinestraNew
             End If
         End If
         Cursor = Windows.Forms.Cursors.WaitCursor
+        Err.Clear()
         Dim obj As New Archivi.Elementi.FinestraPerStampa(IDStruttura, nomeDb, progettoCorrente, False, foldertemp)
         obj.stampa(Nothing)
 
         ' The output file name is known only after stampa has run.
         Dim nomefilepdf As String = obj.NomeFileFinale
         obj = Nothing
+        If Not System.IO.File.Exists(nomefilepdf) Then
+            MostraErroreStampa(Err.Description)
+            Exit Sub
+        End If
 
         ' Page numbers are added and saved back to the same file before Syncfusion styling is
         ' applied to it.
@@ -184,6 +189,14 @@ Partial Public Class frm_FinestraNew
         Cursor = Windows.Forms.Cursors.Default
 
         StampaGenerica.ApriFile(nomefilepdf, False, False)
+    End Sub
+
+    Private Sub MostraErroreStampa(ByVal dettaglio As String)
+        Cursor = Windows.Forms.Cursors.Default
+        With New LogicalMsgBox("Impossibile creare la stampa." & vbCrLf & dettaglio, 0)
+            .SoloOk()
+            .ShowDialog(Me)
+        End With
     End Sub
 #End Region
 
