@@ -264,11 +264,13 @@ Partial Public Class frm_FinestraNew
         Dim valorePresoVetro As Double
 
         ' For a curtain the shaded value is the ratio times the unshaded one, for example 0.5 ×
-        ' 0.6 = 0.30; for every other type the shaded value is taken as entered. Text that does
-        ' not convert leaves the value at 0, because the failing assignment is skipped.
+        ' 0.6 = 0.30; for every other type the shaded value is taken as entered. For a type other
+        ' than curtain or no shading, text that does not convert stops the update; otherwise the
+        ' failing assignment is skipped and the value stays at 0.
         If cmbTipoSchermaturaSolare.SelectedIndex = 0 Then
             valorePresoSopraluce = txtggl_sh_SU_ggl.Text * txtg_gl_n.Text
         Else
+            If Not IsNumeric(txtggl_sh_b.Text) And cmbTipoSchermaturaSolare.SelectedIndex <> 6 Then Exit Sub
             valorePresoSopraluce = txtggl_sh_b.Text
         End If
         ' The unshaded value is the same for every shading type.
