@@ -269,7 +269,7 @@ Partial Public Class frm_FinestraNew
         If istanzaFinestra.boolNessunaSchermaturaMobile = False Then
             If LAST_testoSchermatureMobili = "" Then
                 primoSecondo = True
-                mostraDati_COEFF_TRASM_SOLARE(False)
+                mostraDati_COEFF_TRASM_SOLARE(True)
                 selezionaTab(1)
 
 
@@ -382,7 +382,7 @@ Partial Public Class frm_FinestraNew
         End If
 
         ' The thumbnail is drawn after saving.
-        RegistraFinestra()
+        If Not RegistraFinestra() Then Return False
         DisegnaThumb()
         Return True
 

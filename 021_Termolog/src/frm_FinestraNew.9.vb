@@ -280,7 +280,7 @@ Partial Public Class frm_FinestraNew
 
             'aggiorna le variabili globali relative al titolo della finestra (list S2 si trova col menù a s1 ed è il clone della prima)
             istanzaFinestra.Id = 0
-            RegistraFinestra()
+            If Not RegistraFinestra() Then Return False
             DisegnaThumb()
             butDuplica.Enabled = True
             butElimina.Enabled = True
@@ -289,7 +289,7 @@ Partial Public Class frm_FinestraNew
         End If
     End Function
 
-    Private Sub RegistraFinestra()
+    Private Function RegistraFinestra() As Boolean
         On Error Resume Next
 
         ' A fixture with Id 0 always gets a new GUID, even if it already carried one.
@@ -448,7 +448,7 @@ Partial Public Class frm_FinestraNew
 
         ' istanzaFinestra.Id is read after this call. The scheduling rows and documents below rely
         ' on it.
-        istanzaFinestra.writeOnDB(nomeDb, False, False, False, Nothing) ''qui è la parte di salvataggio (istanzaFinestra.Id = 0)
+        RegistraFinestra = istanzaFinestra.writeOnDB(nomeDb, False, False, False, Nothing) ''qui è la parte di salvataggio (istanzaFinestra.Id = 0)
         ''registrare valori aggiunti provvisoriamente (globali)
 
         Dim modInsert As Boolean = (IDStruttura = 0)
@@ -475,7 +475,7 @@ Partial Public Class frm_FinestraNew
         End If
 
 
-    End Sub
+    End Function
 
     Private Function getPerimetro() As Double
         On Error Resume Next
