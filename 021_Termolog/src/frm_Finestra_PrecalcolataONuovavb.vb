@@ -56,6 +56,9 @@ Public Class frm_Finestra_PrecalcolataONuovavb
         ' Result blocks the UI thread until the background load started in the constructor has
         ' finished.
         elenco = pListaFinestre.Result
+        If pListaFinestre.IsFaulted Then
+            MessageBox.Show(pListaFinestre.Exception.GetBaseException().Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         cmbTemplate.Items.AddRange(elenco.ToArray)
         cmbTemplate.DisplayMember = "Text"
     End Sub
@@ -77,7 +80,6 @@ Public Class frm_Finestra_PrecalcolataONuovavb
         pListaFinestre.Start()
     End Sub
     Private Function InitPiastrelle() As Archivi.Elementi.clCollezioneFinestre
-        On Error Resume Next
 
         Dim lListaTemplateFinestra As New Archivi.Elementi.clCollezioneFinestre(Archivi.ClGlobal.folderTemp)
 
