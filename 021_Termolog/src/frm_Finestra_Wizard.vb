@@ -517,7 +517,7 @@ Public Class frm_Finestra_Wizard
         Dim nrighe As Integer
 
         'abilito l'eliminazione solo se ci sono righe
-        btnElimina.Enabled = (gridFinestre.RowCount > 1)
+        btnElimina.Enabled = (gridFinestre.RowCount > 0)
 
         'stop update del grid
         gridFinestre.BeginUpdate()
@@ -732,7 +732,13 @@ Public Class frm_Finestra_Wizard
                     Dim Finestra As New Archivi.Elementi.Finestra(pNomeDB, ClGlobal.prog, ClGlobal.folderTemp)
                     ' The template is read again for every row, so each copy starts from the
                     ' template and not from the previous row.
+                    Err.Clear()
                     Finestra.RetrieveFromId(pNomeDB, idFinestraOriginale, Nothing)
+                    If Finestra.Id = 0 Then
+                        MsgBox(Err.Description, MsgBoxStyle.Information, My.Resources.Attenzione)
+                        Me.Cursor = Cursors.Default
+                        Return False
+                    End If
 
                     'prendo i valori significativi della finestra originale
                     LarghezzaVetro_Dx = Finestra.primoGeometria.Larghezza / 100
@@ -866,7 +872,12 @@ Public Class frm_Finestra_Wizard
                     '======= GUID  ============================================
                     ''associo il guid della nidiata
                     Finestra.GUID_Nidiata = GuidNidiata
-                    Finestra.writeOnDB(pNomeDB, False, False, False, Nothing)
+                    Err.Clear()
+                    If Not Finestra.writeOnDB(pNomeDB, False, False, False, Nothing) Then
+                        MsgBox(Err.Description, MsgBoxStyle.Information, My.Resources.Attenzione)
+                        Me.Cursor = Cursors.Default
+                        Return False
+                    End If
                     ' Ids gets the Id the window holds after writing.
                     Ids.Add(Finestra.Id)
                     ' A 155 x 155 preview is made for each new window.
@@ -961,7 +972,8 @@ Public Class frm_Finestra_Wizard
 
     Private Sub frm_KeyPress(sender As Object, e As KeyPressEventArgs) Handles MyBase.KeyPress
         ' The form sees every key first. Codes 46 and 44 are the dot and the comma, and either one
-        ' becomes the decimal separator.
+        ' becomes the decimal separator, except in the prefix box and the name column.
+        If txtPrefisso.Focused OrElse (gridFinestre.ContainsFocus AndAlso gridFinestre.CurrentCell.ColIndex = 1) Then Exit Sub
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then If Not e.KeyChar.ToString.Equals(Programma.Sep_Dec()) Then e.KeyChar = Programma.Sep_Dec()
     End Sub
 
