@@ -31,7 +31,7 @@ Public Class frm_Locale_Portata
     ''' number. Any key press also marks the dialog as changed.
     ''' </summary>
     Private Sub frm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
+        If (Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44) AndAlso Not txtNome.Focused Then
             If Not e.KeyChar.ToString.Equals(Strumenti.Programma.Sep_Dec) Then
                 e.KeyChar = Strumenti.Programma.Sep_Dec
             End If
@@ -523,8 +523,8 @@ Public Class frm_Locale_Portata
         ' ControlliCampi_Indiretta has already required a selection, so SelectedItem is set here.
         PortataIndiretta.ID = CType(cmbFlussoProvenienteDa_Indiretta.SelectedItem, Strumenti.clElementoComboInfoAggiuntiva).InfoAggiuntiva
         ' The text is converted implicitly. It was shown with "#,##0.0", so a typed value keeps
-        ' only as many decimals as the user entered.
-        PortataIndiretta.Aw = txtAw_Indiretta.Text
+        ' only as many decimals as the user entered. Untouched text keeps the stored value.
+        If txtAw_Indiretta.Text <> Format(PortataIndiretta.Aw, "#,##0.0") Then PortataIndiretta.Aw = txtAw_Indiretta.Text
     End Sub
 
     Private Sub Salva_DatiPortataDiretta_VentilazioneMeccanica()
@@ -644,7 +644,7 @@ Public Class frm_Locale_Portata
                         s = My.Resources._della_temperatura_invernale_d0
 
                 End Select
-                If txtT_ImmissioneFlussoAria.Text = "" Then
+                If txtT_ImmissioneFlussoAria.Text = "" OrElse Not IsNumeric(txtT_ImmissioneFlussoAria.Text) Then
                     MsgBox(My.Resources.E_necessario_inserire_il_valor66 & s, MsgBoxStyle.Exclamation, Titolo)
                     txtT_ImmissioneFlussoAria.Focus()
                     Exit Function
