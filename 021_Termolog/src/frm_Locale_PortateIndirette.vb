@@ -143,6 +143,7 @@ Public Class frm_Locale_PortateIndirette
             Me.Mostra_GridPortateIndirette()
             Me.pModificato = True
         End If
+        frmLocale_Ventilazione_Portata.Dispose()
         frmLocale_Ventilazione_Portata = Nothing
     End Sub
 
