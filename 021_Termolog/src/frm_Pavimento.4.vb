@@ -95,12 +95,15 @@ Partial Friend Class frm_Pavimento
             End With
         End If
 
+        Dim esito As Boolean = (Err.Number = 0)
+
         Dim fname = System.IO.Path.Combine(ClGlobal.folderTemp, "motoreorario.xml")
         MotoreOrario.Salva(fname)
+        If Not MotoreOrario Is Nothing AndAlso Err.Number <> 0 Then esito = False
         dataListener.ResetListener()
 
-        ' Returns True even when a conversion or the save failed, because every error is resumed.
-        Return True
+        ' Returns False when a conversion or the save failed, even though every error is resumed.
+        Return esito
 
     End Function
 
@@ -454,7 +457,11 @@ Partial Friend Class frm_Pavimento
             pIstanzaStruVSTerr.WriteOnDB(nometabella, False)
             IDPavimento = pIstanzaStruVSTerr.Id
             ' The hourly parameters are saved after the floor, so R_f uses the Ub just stored.
-            Orario_Registra()
+            If Not Orario_Registra() Then
+                MsgBox(My.Resources.E_necessario_controllare_il_va, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                Cursor.Current = Cursors.Default
+                Return False
+            End If
 
         Else
             Cursor.Current = Cursors.Default
