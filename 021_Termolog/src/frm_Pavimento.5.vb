@@ -340,7 +340,9 @@ Partial Class frm_Pavimento
 
         ' The database record goes first. The dispersion-table entries are removed only
         ' afterwards.
+        Err.Clear()
         clCollezionePavimenti.Elimina(Programma.Nome_dbRelazioneCorrente(pFolderTemp), IDPavimento)
+        If Err.Number <> 0 Then Exit Function
         ' Tells the caller that stored data changed.
         HoRegistrato_Cancellato_Qualcosa = True
         If pStrutturaUtilizzataNelleDispersioni Then

@@ -350,7 +350,7 @@ Partial Public Class frm_Precalcolate
             ctrCloud.SincronizzaElemento_Elimina(Archivi.Elementi.clCollezionePrecalcolate.RetrieveElemento(IDStruttura))
         End If
 
-        Archivi.Elementi.clCollezionePrecalcolate.Elimina(nomeDb, IDStruttura, Nothing)
+        If Not Archivi.Elementi.clCollezionePrecalcolate.Elimina(nomeDb, IDStruttura, Nothing) Then Return False
 
         ' Tells the caller that its lists need refreshing.
         HoRegistrato_Cancellato_Qualcosa = True
