@@ -152,7 +152,7 @@ Public Class ctrOpaca_Verifica
                     canvas.DrawImage(My.Resources.rosso, New System.Drawing.Rectangle(padd, ycentro(0) - 16, 16, 16))
                 Else
                     s = My.Resources.Trasmittanza_superbonus_OK & vbNewLine
-                    s = s & Format(Me.Struttura.U, Strumenti.Formattazione.FormatU) & " < " & Format(VerificaTrasmittanza, Strumenti.Formattazione.FormatU) & " W/m²K"
+                    s = s & Format(Me.Struttura.U, Strumenti.Formattazione.FormatU) & " <= " & Format(VerificaTrasmittanza, Strumenti.Formattazione.FormatU) & " W/m²K"
                     s = s & vbNewLine & sOpzXml
                     b = New SolidBrush(Color.Black)
                     canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, ycentro(0) - 16, 16, 16))
@@ -203,7 +203,7 @@ Public Class ctrOpaca_Verifica
                     canvas.DrawImage(My.Resources.rosso, New System.Drawing.Rectangle(padd, ycentro(1 - indice) - 16, 16, 16))
                 Else
                     s = My.Resources.Trasmittanza_OK & vbNewLine
-                    s = s & Format(Me.Struttura.U, Strumenti.Formattazione.FormatU) & " < " & Format(ULimite, Strumenti.Formattazione.FormatU) & " W/m²K"
+                    s = s & Format(Me.Struttura.U, Strumenti.Formattazione.FormatU) & " <= " & Format(ULimite, Strumenti.Formattazione.FormatU) & " W/m²K"
                     s = s & vbNewLine & sOpzXml
                     b = New SolidBrush(Color.Black)
                     canvas.DrawImage(My.Resources.verde, New System.Drawing.Rectangle(padd, ycentro(1 - indice) - 16, 16, 16))

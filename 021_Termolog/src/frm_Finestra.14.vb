@@ -362,7 +362,7 @@ Partial Public Class frm_Finestra
                         ' A Uw of zero or less draws no icon and no verdict, only the zone text.
                         If u_Uw > 0 Then
                             Testo_UL = My.Resources.Trasmittanza_superbonus_OK & vbCrLf
-                            Testo_UL &= Format(u_Uw, Formattazione.FormatU) & " < " & Format(u_limite, Formattazione.FormatU) & " W/m²K"
+                            Testo_UL &= Format(u_Uw, Formattazione.FormatU) & " <= " & Format(u_limite, Formattazione.FormatU) & " W/m²K"
                             pennello = Brushes.Black
                             Canvas.DrawImage(My.Resources.verde, New Rectangle(x_Ver_UL, y_Ver_UL, u_punto_verde, u_punto_verde))
                         End If
@@ -422,7 +422,7 @@ Partial Public Class frm_Finestra
                 Else
                     If u_Uw > 0 Then
                         Testo_UL = My.Resources.Trasmittanza_OK & vbCrLf
-                        Testo_UL &= Format(u_Uw, Formattazione.FormatU) & " < " & Format(u_limite, Formattazione.FormatU) & " W/m²K"
+                        Testo_UL &= Format(u_Uw, Formattazione.FormatU) & " <= " & Format(u_limite, Formattazione.FormatU) & " W/m²K"
                         pennello = Brushes.Black
                         Canvas.DrawImage(My.Resources.verde, New Rectangle(x_Ver_UL, y_Ver_UL, u_punto_verde, u_punto_verde))
                     End If

@@ -306,7 +306,7 @@ Partial Public Class frm_FinestraNew
                         Canvas.DrawImage(My.Resources.rosso, New Rectangle(x, y, w, w))
                     ElseIf ValoreU > 0 Then
                         Testo = My.Resources.Trasmittanza_superbonus_OK & Chr(13) & Chr(10)
-                        Testo = Testo & Format(ValoreU, Formattazione.FormatU) & " < " & Format(ULimit, Formattazione.FormatU) & " W/m²K"
+                        Testo = Testo & Format(ValoreU, Formattazione.FormatU) & " <= " & Format(ULimit, Formattazione.FormatU) & " W/m²K"
                         Brush = Brushes.Black
 
                         Canvas.DrawImage(My.Resources.verde, New Rectangle(x, y, w, w))
@@ -382,7 +382,7 @@ Partial Public Class frm_FinestraNew
                     Canvas.DrawImage(My.Resources.rosso, New Rectangle(x, y, w, w))
                 ElseIf ValoreU > 0 Then
                     Testo = My.Resources.Trasmittanza_OK & Chr(13) & Chr(10)
-                    Testo = Testo & Format(ValoreU, Formattazione.FormatU) & " < " & Format(ULimit, Formattazione.FormatU) & " W/m²K"
+                    Testo = Testo & Format(ValoreU, Formattazione.FormatU) & " <= " & Format(ULimit, Formattazione.FormatU) & " W/m²K"
                     Brush = Brushes.Black
 
                     Canvas.DrawImage(My.Resources.verde, New Rectangle(x, y, w, w))

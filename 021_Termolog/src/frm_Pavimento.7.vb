@@ -36,7 +36,7 @@ Partial Friend Class frm_Pavimento
 
         'bordino
         Dim r As New Rectangle(0, 0, PanelVerifiche.Width - 1, PanelVerifiche.Height - 1)
-        Canvas.DrawRectangle(New Pen(Color.Silver), r)
+        Canvas.DrawRectangle(Pens.Silver, r)
 
         x = 10
         y = 6
@@ -68,7 +68,7 @@ Partial Friend Class frm_Pavimento
                     Canvas.DrawImage(My.Resources.ko, New Rectangle(CInt(x), CInt(y), 32, 32))
                 Else
                     t = My.Resources.Trasmittanza_OK & vbCrLf
-                    t &= Format(uMax, Formattazione.FormatU) & " < " & Format(uLimit, Formattazione.FormatU)
+                    t &= Format(uMax, Formattazione.FormatU) & " <= " & Format(uLimit, Formattazione.FormatU)
                     b = New SolidBrush(Color.Black)
                     Canvas.DrawImage(My.Resources.verifica_32, New Rectangle(CInt(x), CInt(y), 32, 32))
                 End If
@@ -77,11 +77,12 @@ Partial Friend Class frm_Pavimento
 
             ' 40 leaves room for the 32-pixel icon plus an 8-pixel margin above the separator.
             y += 40
-            Canvas.DrawLine(New Pen(Color.Silver), 0, y, PanelVerifiche.Width, y)
+            Canvas.DrawLine(Pens.Silver, 0, y, PanelVerifiche.Width, y)
             y += 4
             x_text = 6
 
             'parametri di verifica
+            f.Dispose()
             f = New System.Drawing.Font("Tahoma", 8, FontStyle.Regular)
             ' b keeps the verdict colour, so these lines are red when the check fails.
             Canvas.DrawString(My.Resources.Condizioni_di_verifica, f, b, x_text, y, MyStringFormat)
@@ -96,6 +97,10 @@ Partial Friend Class frm_Pavimento
             Canvas.DrawString(My.Resources.Anno0 & CStr(pProgettoCorrente.annoDataDIA), f, b, x_text, y, MyStringFormat)
 
         End If
+
+        If b IsNot Nothing Then b.Dispose()
+        f.Dispose()
+        MyStringFormat.Dispose()
 
     End Sub
 

@@ -377,7 +377,7 @@ Partial Public Class frm_Precalcolate
                     lblVerifica.ForeColor = Color.Red
                 Else
                     s = My.Resources.Trasmittanza_OK
-                    s &= vbCrLf & Format(U, Strumenti.Formattazione.FormatU) & " < " & Format(uLimite_Form, Strumenti.Formattazione.FormatU)
+                    s &= vbCrLf & Format(U, Strumenti.Formattazione.FormatU) & " <= " & Format(uLimite_Form, Strumenti.Formattazione.FormatU)
                     pctVerifica.Image = My.Resources.verifica_32
                     lblVerifica.ForeColor = Color.Black
                 End If

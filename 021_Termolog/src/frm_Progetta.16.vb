@@ -173,7 +173,7 @@ Partial Public Class frm_Progetta
                     canvas.DrawImage(My.Resources.rosso, New Rectangle(DistanzaDallaSinistraPerLeIcone, h(0) - 16, 16, 16))
                 Else
                     testo = My.Resources.Trasmittanza_superbonus_OK & vbCrLf
-                    testo &= Format(p_Struttura.U, Formattazione.FormatU) & " < " & Format(Trasmittanzasuperbonus, Formattazione.FormatU) & " W/m²K"
+                    testo &= Format(p_Struttura.U, Formattazione.FormatU) & " <= " & Format(Trasmittanzasuperbonus, Formattazione.FormatU) & " W/m²K"
                     testo &= vbCrLf & orig
                     Brush = New SolidBrush(Color.Black)
                     canvas.DrawImage(My.Resources.verde, New Rectangle(DistanzaDallaSinistraPerLeIcone, h(0) - 16, 16, 16))
@@ -215,7 +215,7 @@ Partial Public Class frm_Progetta
                     canvas.DrawImage(My.Resources.rosso, New Rectangle(DistanzaDallaSinistraPerLeIcone, h(1 - traslatore) - 16, 16, 16))
                 Else
                     testo = My.Resources.Trasmittanza_OK & vbCrLf
-                    testo &= Format(p_Struttura.U, Formattazione.FormatU) & " < " & Format(trasmittanzaLim, Formattazione.FormatU) & " W/m²K"
+                    testo &= Format(p_Struttura.U, Formattazione.FormatU) & " <= " & Format(trasmittanzaLim, Formattazione.FormatU) & " W/m²K"
                     testo &= vbCrLf & Orig
                     Brush = New SolidBrush(Color.Black)
                     canvas.DrawImage(My.Resources.verde, New Rectangle(DistanzaDallaSinistraPerLeIcone, h(1 - traslatore) - 16, 16, 16))
