@@ -445,7 +445,7 @@ Partial Public Class frm_Ponte2
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 nomeDuplica = .Nome
                 modifica = .Modifica
-            Else : Return Nothing
+            Else : .Dispose() : Return Nothing
             End If
         End With
 
@@ -456,6 +456,7 @@ Partial Public Class frm_Ponte2
         Me.ctrPonte.Nome = nomeDuplica
         Me.ctrPonte.Codice = frmDupl.Codice
         Me.ctrPonte.DisperdeVerso = frmDupl.Verso
+        frmDupl.Dispose()
         ' Only a successful save moves IDPonte to the copy and flags the caller.
         If Me.ctrPonte.Registra Then Me.IDPonte = Me.ctrPonte.IDPonte : Me.HoRegistrato_Cancellato_Qualcosa = True
 

@@ -419,9 +419,11 @@ Partial Public Class frm_Precalcolate
             cmbDisperdeVerso.Text = frm.Verso
             ModificaAttivata = frm.Modifica
         Else
+            frm.Dispose()
             Return Nothing
 
         End If
+        frm.Dispose()
         If nome = "" Then Return Nothing
 
         txtNome.Text = nome
