@@ -215,7 +215,7 @@ Partial Class frm_PrecalcolataOOpaca
         Me.ButtonOpaca.Cursor = System.Windows.Forms.Cursors.Hand
         Me.ButtonOpaca.FocusCuesEnabled = False
         Me.ButtonOpaca.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
-        Me.ButtonOpaca.HoverImage = My.Resources.Resources.nuova_pre_over
+        Me.ButtonOpaca.HoverImage = My.Resources.Resources.nuova_strat_over
         Me.ButtonOpaca.Image = My.Resources.Resources.nuova_strat
         Me.ButtonOpaca.ImagePosition = DevComponents.DotNetBar.eImagePosition.Top
         Me.ButtonOpaca.Name = "ButtonOpaca"
@@ -285,7 +285,7 @@ Partial Class frm_PrecalcolataOOpaca
         Me.ButtonPrecalcolata.Cursor = System.Windows.Forms.Cursors.Hand
         Me.ButtonPrecalcolata.FocusCuesEnabled = False
         Me.ButtonPrecalcolata.HotTrackingStyle = DevComponents.DotNetBar.eHotTrackingStyle.Image
-        Me.ButtonPrecalcolata.HoverImage = My.Resources.Resources.nuova_strat_over
+        Me.ButtonPrecalcolata.HoverImage = My.Resources.Resources.nuova_pre_over
         Me.ButtonPrecalcolata.Image = My.Resources.Resources.nuova_pre
         Me.ButtonPrecalcolata.Name = "ButtonPrecalcolata"
         Me.ButtonPrecalcolata.Style = DevComponents.DotNetBar.eDotNetBarStyle.VS2010
