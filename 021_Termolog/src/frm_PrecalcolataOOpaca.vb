@@ -58,6 +58,7 @@ Public Class frm_PrecalcolataOOpaca
         ' left as they were.
         If RadioOpaca.Checked And cmbTipologia.SelectedIndex > 0 Then
             Me.Crea()
+            If struttura Is Nothing Then Exit Sub
         End If
         nome = txtNome.Text
         ' The side is returned as display text, not as an index.
@@ -112,13 +113,15 @@ Public Class frm_PrecalcolataOOpaca
     End Sub
 
     Private Sub Crea()
-        ' Errors are skipped line by line, so a failing builder leaves struttura unchanged while
+        ' Errors are skipped line by line, so a failing builder leaves struttura Nothing while
         ' the name and code lines still run.
         On Error Resume Next
         Dim S As E_CODICE_STRUTTURA
         Dim strSpes As String
         Dim sw As Boolean
         Dim strSp() As String
+        struttura = Nothing
+        If cmbSpessori.SelectedItem Is Nothing Then Exit Sub
         ' Parts are joined with "-" (semicolons were swapped at fill time). Parts containing "/"
         ' become 100, e.g. "12-3/5-20" gives "12-100-20". Otherwise parentheses are dropped and
         ' "+" parts are summed as integers, e.g. "(10+5)-20" gives "15-20".
