@@ -292,10 +292,9 @@ Partial Public Class frm_Precalcolate
 
         Dim C As Double = txtCapacita.TextBox.Value
 
-        calcolaYeC += "Capacità termica stimata."
-
         If U > 0 And C = 0 Then   'in Kj/m2*k
             txtCapacita.TextBox.Value = "50"
+            calcolaYeC += "Capacità termica stimata."
         End If
     End Function
 
