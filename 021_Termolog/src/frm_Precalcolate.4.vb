@@ -105,7 +105,7 @@ Partial Public Class frm_Precalcolate
         If lavorazione > 0 Then
             Dim StratiPrima As List(Of Archivi.Elementi.Materiale) = Composta_Princ.SottoStrutturaPrima(lavorazione)
             For I As Integer = StratiPrima.Count - 1 To 0 Step -1
-                Composta_Incl.Materiali.Insert(I, StratiPrima(I).Clone)
+                Composta_Incl.Materiali.Insert(0, StratiPrima(I).Clone)
             Next
         End If
 
@@ -113,7 +113,7 @@ Partial Public Class frm_Precalcolate
         ' full wall thickness.
         If lavorazione + H < Composta_Princ.Spessore Then
             Dim StratiDopo As List(Of Archivi.Elementi.Materiale) = Composta_Princ.SottoStrutturaDopo(lavorazione + H)
-            For I As Integer = StratiDopo.Count - 1 To 0 Step -1
+            For I As Integer = 0 To StratiDopo.Count - 1
                 Composta_Incl.Materiali.Add(StratiDopo(I).Clone)
             Next
         End If
