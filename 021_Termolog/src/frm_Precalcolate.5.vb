@@ -293,17 +293,17 @@ Partial Class frm_Precalcolate
         SistemaPannelloUlimite()
         Disegna()
 
-        ' The U-prima fields follow Checked here and Enabled in the handler below, so whichever
-        ' event fired last decides their state.
+        ' The U-prima fields follow Checked here, and in the handler below they are enabled only
+        ' while the check is both enabled and checked.
         txtboxUprima.Enabled = chkTrasmittanza.Checked
         LabelUprima.Enabled = chkTrasmittanza.Checked
         LabelUPrimaW.Enabled = chkTrasmittanza.Checked
     End Sub
 
     Private Sub chkTrasmittanza_EnabledChanged(sender As Object, e As EventArgs) Handles chkTrasmittanza.EnabledChanged
-        txtboxUprima.Enabled = chkTrasmittanza.Enabled
-        LabelUprima.Enabled = chkTrasmittanza.Enabled
-        LabelUPrimaW.Enabled = chkTrasmittanza.Enabled
+        txtboxUprima.Enabled = chkTrasmittanza.Enabled AndAlso chkTrasmittanza.Checked
+        LabelUprima.Enabled = chkTrasmittanza.Enabled AndAlso chkTrasmittanza.Checked
+        LabelUPrimaW.Enabled = chkTrasmittanza.Enabled AndAlso chkTrasmittanza.Checked
     End Sub
 
     Private Sub TabControlAdv1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControlAdv1.SelectedIndexChanged
