@@ -62,6 +62,8 @@ Partial Public Class frm_Progetta
         ' The folder is created on demand, so the first thumbnail can be saved on a clean install.
         If Not IO.Directory.Exists(p_cartellaImmagini) Then IO.Directory.CreateDirectory(p_cartellaImmagini)
         bmp.Save(IO.Path.Combine(p_cartellaImmagini, String.Format("opaca-{0}.bmp", id.ToString)))
+        g.Dispose()
+        bmp.Dispose()
 
     End Sub
 
