@@ -1426,7 +1426,7 @@ Public Class ctrOpaca_Stratigrafia
 				'---- caso di nuova calcoata--> verso prodotto - la copio nel db generale
 				If Me.nomeDB.ToLower <> nomeDatabase.ToLower Then
 					Dim m As New Archivi.Elementi.Materiale
-					m.RetrieveFromId(Me.nomeDB, f.idUltimoMaterialeInserito)
+					m.RetrieveFromId(nomeDatabase, f.idUltimoMaterialeInserito)
 					m.Id = 0
 					m.writeOnDB(Strumenti.Programma.Nome_db, False)
 				End If

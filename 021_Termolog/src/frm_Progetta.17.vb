@@ -16,6 +16,7 @@ Partial Public Class frm_Progetta
         If foglio Is Nothing Then Exit Sub
         Dim restStatic As Single = Me.foglio.Width - 18
         Me.foglio.BeginUpdate()
+        Me.foglioCAM.BeginUpdate()
 
 
         Me.foglio.ColWidths.SetSize(2, 65)
@@ -268,10 +269,10 @@ Partial Public Class frm_Progetta
                 If Not Me.nomeDb.ToLower = nomeDatabase.ToLower Then
 
                     Dim mat As New Archivi.Elementi.Materiale
-                    ' The copy is read from nomeDb using the new id, not from nomeDatabase where
-                    ' the dialog saved it. Only then is it written to Programma.Nome_db() with Id
+                    ' The copy is read from nomeDatabase, where the dialog saved it, using the new
+                    ' id. Only then is it written to Programma.Nome_db() with Id
                     ' cleared.
-                    mat.RetrieveFromId(Me.nomeDb, f.idUltimoMaterialeInserito, False)
+                    mat.RetrieveFromId(nomeDatabase, f.idUltimoMaterialeInserito, False)
                     mat.Id = 0
                     mat.writeOnDB(Programma.Nome_db(), False, False, Nothing)
 
