@@ -194,7 +194,9 @@ Partial Public Class frm_Progetta
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         On Error Resume Next
-        txtPercorso.Items.Add(pPercorsi)
+        For Each percorso As String In pPercorsi
+            txtPercorso.Items.Add(percorso)
+        Next
         txtPercorso.DropDownHeight = 200
         txtPercorso.AutoCompleteSource = AutoCompleteSource.CustomSource
         txtPercorso.AutoCompleteMode = AutoCompleteMode.Suggest
