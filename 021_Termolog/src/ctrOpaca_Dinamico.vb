@@ -417,7 +417,12 @@ Public Class ctrOpaca_Dinamico
                 ' Fourier number of the layer for a one-hour step (3600 s): lambda·3600 /
                 ' (ro·c·1000·(s/1000)²), with the thickness turned from mm into metres. Example:
                 ' lambda 2.0, ro 2400, c 1.0, s 200 gives 7200 / 96000 = 0.075.
+                Err.Clear()
                 Dim thetha As Double = foglio(c, E_COLONNA.Lambda).CellValue * 3600 / (foglio(c, E_COLONNA.Ro).CellValue * foglio(c, E_COLONNA.Capacita).CellValue * 1000 * ((foglio(c, E_COLONNA.Spessore).CellValue / 1000) ^ 2))
+                If Err.Number <> 0 OrElse Not IsNumeric(foglio(c, E_COLONNA.R).CellValue) Then
+                    MessageBox.Show("Lo strato " & foglio(c, E_COLONNA.Materiale).Text & " ha valori mancanti o non numerici: i suoi nodi non sono stati calcolati.")
+                    Continue For
+                End If
 
                 ' Number of calculation nodes for the layer. With thetha 0.075, sqrt(0.5/0.075 +
                 ' 0.999999) = sqrt(7.67) ≈ 2.77, rounded to 3. With thetha 0.343, sqrt(2.46) ≈

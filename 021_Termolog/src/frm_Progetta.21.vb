@@ -136,7 +136,12 @@ Partial Public Class frm_Progetta
 
             ' Thickness in column 2 is in mm, so it is divided by 1000 to get metres. Example:
             ' column 8 = 1, columns 23 and 25 = 1 and 100 mm give 3600 / (1000 × 0.01) = 360.
+            Err.Clear()
             F0 = (foglio.Item(i, 8).CellValue * 3600) / ((foglio.Item(i, 23).CellValue * foglio.Item(i, 25).CellValue * 1000) * ((foglio.Item(i, 2).CellValue / 1000) ^ 2))
+            If Err.Number <> 0 OrElse Not IsNumeric(foglio.Item(i, 24).CellValue) Then
+                MessageBox.Show("Lo strato " & foglio.Item(i, 1).Text & " ha valori mancanti o non numerici: i suoi nodi non sono stati calcolati.")
+                Continue For
+            End If
 
             Dim Num_Cn As Double
 
