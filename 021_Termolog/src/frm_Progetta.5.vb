@@ -27,7 +27,7 @@ Partial Public Class frm_Progetta
     ''' </summary>
     Private Sub Calcolo_Sfasamento()
 
-        On Error Resume Next
+        On Error GoTo ErroreCalcolo
 
         ' When pEsci is set, nothing is computed and the fields keep their previous values.
         If pEsci Then Exit Sub
@@ -172,6 +172,11 @@ Partial Public Class frm_Progetta
         mio = Nothing
 
         Me.Cursor = Cursors.Default
+        Exit Sub
+
+ErroreCalcolo:
+        Me.Cursor = Cursors.Default
+        MsgBox("ERRORE durante il calcolo: " & Err.Description, MsgBoxStyle.Exclamation)
 
     End Sub
 
@@ -283,7 +288,9 @@ Partial Public Class frm_Progetta
 
         On Error Resume Next
 
+        Dim vecchiaImmagine As Image = pctImmagine.Image
         pctImmagine.Image = Nothing
+        If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         pctImmagine.SizeMode = PictureBoxSizeMode.Zoom
 
         If File.Exists(nome) Then
@@ -346,6 +353,7 @@ Partial Public Class frm_Progetta
         newG.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
 
         p_DisegnoOpaca.Disegna(newG, New Rectangle(0, 0, pctImmagine.Bounds.Width, pctImmagine.Bounds.Height), 0.9!, False, False)
+        newG.Dispose()
         pctImmagine.Image = bmp
 
     End Sub
