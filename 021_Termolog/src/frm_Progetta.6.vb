@@ -212,13 +212,15 @@ Partial Public Class frm_Progetta
                             Me.txtNome.Text = My.Resources.Vetro & CInt(sV).ToString & "-" & CInt(sI).ToString & "-" & CInt(sV).ToString & "-" & CInt(sI).ToString & "-" & CInt(sV).ToString & " (" & frm.cmbGas.Text & ")"
                         Case Else
                     End Select
-                    ' On OK the glazing path returns here, so the random colour, the listener
-                    ' reactivation and generaNodiDiCalcolo below never run for it. On Cancel the
-                    ' normal path continues.
+                    ' On OK the glazing path returns here, so the random colour below never runs
+                    ' for it; the listener is reactivated and the nodes are generated before
+                    ' returning. On Cancel the normal path continues.
                     Me.pModificato = True
                     foglio.EndUpdate()
                     foglio.CurrentCell.Activate(2, 2)
                     Me.txtNome.Focus()
+                    Me.dataListener.AttivaListener()
+                    Me.generaNodiDiCalcolo()
                     Exit Sub
                 End If
             End Using
