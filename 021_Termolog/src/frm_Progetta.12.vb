@@ -670,7 +670,7 @@ Partial Public Class frm_Progetta
             ' set, so only the Yes, No and Cancel results can come back.
             Select Case MsgBox(My.Resources.Resources.Vuoi_salvare_la_struttura_corr, MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, My.Resources.Resources.Attenzione)
                 Case MsgBoxResult.Yes
-                    btnSalva.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+                    If Programma.VersioneDEMO Then Programma.MessaggioDEMO("") Else Struttura_Registra()
                 Case MsgBoxResult.No
                 Case MsgBoxResult.Cancel
                     Exit Sub

@@ -41,7 +41,7 @@ Partial Public Class frm_Progetta
         Me.txtNome.Text = nomeNuovoElemento
 
         ' AVANZAMENTO
-        Me.txtCodice.Text = Me.CategoriaStruttura_perNuovo_COMBO.Substring(0, 3).ToUpper & numeroProgressivoNuovaStruttura.ToString("000")
+        Me.txtCodice.Text = Microsoft.VisualBasic.Left(Me.CategoriaStruttura_perNuovo_COMBO, 3).ToUpper & numeroProgressivoNuovaStruttura.ToString("000")
 
         Me.cmbTipo.Text = Me.CategoriaStruttura_perNuovo_COMBO
         ' A category missing from the combo falls back to "Parete" with the second

@@ -332,7 +332,7 @@ Partial Public Class frm_ProgettaNew
 
         Case MsgBoxResult.Yes
           ' Yes saves first; No discards; both go on to create a new structure.
-          Me.btnSalva.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+          If Programma.VersioneDEMO Then Programma.MessaggioDEMO("") Else Me.Struttura_Registra()
 
         Case MsgBoxResult.No
 
@@ -399,7 +399,7 @@ Partial Public Class frm_ProgettaNew
     pStruttura.Nome = My.Resources.Nuova_struttura & " - " & Me.CategoriaStruttura_perNuovo_COMBO & " " & nuovoId
     ' Code is the first three letters of the category in capitals plus the number padded to three
     ' digits: "Parete" and 7 give "PAR007", and 1234 gives "PAR1234".
-    pStruttura.Codice = Me.CategoriaStruttura_perNuovo_COMBO.Substring(0, 3).ToUpper & nuovoId.ToString("000")
+    pStruttura.Codice = Microsoft.VisualBasic.Left(Me.CategoriaStruttura_perNuovo_COMBO, 3).ToUpper & nuovoId.ToString("000")
     pStruttura.Tipo = Me.CategoriaStruttura_perNuovo_COMBO
 
     If pStruttura.Tipo = "" Then
@@ -544,7 +544,7 @@ Partial Public Class frm_ProgettaNew
     If Me.ctrOpaca_Dinamico1 IsNot Nothing Then
       Me.ctrOpaca_Dinamico1.verso = pStruttura.DisperdeVerso
       Me.ctrOpaca_Dinamico1.foglio = ctrOpaca_Stratigrafia1.foglio
-      Me.ctrOpaca_Dinamico1.p_Struttura = pDisegnoOpaca
+      Me.ctrOpaca_Dinamico1.p_Struttura = pStruttura
       Me.ctrOpaca_Dinamico1.generaNodiDiCalcolo()
     End If
 
