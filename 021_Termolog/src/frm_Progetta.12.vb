@@ -636,7 +636,11 @@ Partial Public Class frm_Progetta
         CambiaAdduttanze()
         Calcolo_Calcola(False)
 
-        Struttura_Registra()
+        If Struttura_Registra() = False Then
+            IDStruttura = CInt(p_oldIdCopia)
+            p_Copia = False
+            Exit Sub
+        End If
 
         cmbDisperdeVerso.Enabled = True
         cmbTipo.Enabled = True

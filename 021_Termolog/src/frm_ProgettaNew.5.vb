@@ -68,6 +68,12 @@ Partial Public Class frm_ProgettaNew
         Try
             ' These exits happen before the shared connection is opened, so there is nothing to
             ' close.
+            Dim vecchioNomeStruttura As String = String.Empty
+            ' The name is captured before the name control writes the new one. When a glass is
+            ' edited, windows that still refer to this value are updated to the new name.
+            If pStruttura.Nome IsNot DBNull.Value Then
+                vecchioNomeStruttura = pStruttura.Nome
+            End If
             If ctrOpaca_Nome1.Registra() = False Then Exit Function
             If ctrOpaca_Stratigrafia1 IsNot Nothing Then
                 If ctrOpaca_Stratigrafia1.Controlla(pStruttura.DisperdeVerso) = False Then
@@ -135,12 +141,6 @@ Partial Public Class frm_ProgettaNew
                 ctrOpaca_Stratigrafia1.Registra()
             End If
 
-            Dim vecchioNomeStruttura As String = String.Empty
-            ' The name is captured before writeOnDB. When a glass is edited, windows that still
-            ' refer to this value are updated to the new name.
-            If pStruttura.Nome IsNot DBNull.Value Then
-                vecchioNomeStruttura = pStruttura.Nome
-            End If
 
 
             If ExpandablePanelComputo.Visible = True Then
@@ -330,6 +330,8 @@ Partial Public Class frm_ProgettaNew
         Dim ua As String = Path.Combine(p_cartellaImmagini, String.Format("opaca-{0}.bmp", id.ToString))
 
         bmp.Save(ua)
+        g.Dispose()
+        bmp.Dispose()
 
 
     End Sub
@@ -395,7 +397,11 @@ Partial Public Class frm_ProgettaNew
             pEsci = False
             CambiaAdduttanze()
             Calcolo_Calcola(False)
-            Struttura_Registra()
+            If Struttura_Registra() = False Then
+                IDStruttura = CInt(p_oldIdCopia)
+                pCopia = False
+                Exit Sub
+            End If
             ctrOpaca_Nome1.cmbDisperdeVerso.Enabled = True
             ctrOpaca_Nome1.cmbTipo.Enabled = True
             ctrOpaca_Nome1.cmbDisposizione.Enabled = True
