@@ -558,6 +558,7 @@ Partial Public Class frm_ProgettaNew
         Note = coll.Note
 
         xml = File.ReadAllText(xmlPath)
+        If String.IsNullOrEmpty(xml) Then Exit Sub
 
         'devo trovare il tipo di materiale che corrisponde
         'deve verificare se la struttura è vetro oppure opaca
