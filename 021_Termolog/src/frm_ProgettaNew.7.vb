@@ -103,6 +103,7 @@ Partial Public Class frm_ProgettaNew
             g0.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
             pDisegnoOpaca.Disegna(g0, New Rectangle(0, 0, CtrImmagine1.Width, CtrImmagine1.Height), 0.9F, False, False)
+            g0.Dispose()
             CtrImmagine1.setImmagine(bmp0)
         End If
     End Sub
@@ -183,7 +184,7 @@ Partial Public Class frm_ProgettaNew
             If ctrOpaca_Norma1 Is Nothing Then
                 Return pchkIgroChecked
             Else
-                Return CBool(ctrOpaca_Norma1.chkIgro.Text)
+                Return ctrOpaca_Norma1.chkIgro.Checked
             End If
         End Get
         Set(value As Boolean)
@@ -195,7 +196,7 @@ Partial Public Class frm_ProgettaNew
             If ctrOpaca_Norma1 Is Nothing Then
                 Return pchkCipChecked
             Else
-                Return CBool(ctrOpaca_Norma1.chkCip.Text)
+                Return ctrOpaca_Norma1.chkCip.Checked
             End If
         End Get
         Set(value As Boolean)
@@ -207,7 +208,7 @@ Partial Public Class frm_ProgettaNew
             If ctrOpaca_Norma1 Is Nothing Then
                 Return pchkTrasmittanzaChecked
             Else
-                Return CBool(ctrOpaca_Norma1.chkTrasmittanza.Text)
+                Return ctrOpaca_Norma1.chkTrasmittanza.Checked
             End If
         End Get
         Set(value As Boolean)
@@ -219,7 +220,7 @@ Partial Public Class frm_ProgettaNew
             If ctrOpaca_Norma1 Is Nothing Then
                 Return pchkSfasaChecked
             Else
-                Return CBool(ctrOpaca_Norma1.chkSfasa.Text)
+                Return ctrOpaca_Norma1.chkSfasa.Checked
             End If
         End Get
         Set(value As Boolean)
