@@ -44,6 +44,7 @@ Public Class frm_Progetta_CTIR15
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         ' Rebuilds Struttura so the caller gets the values shown at the moment OK is pressed.
         Me.Crea()
+        If cmbSpessori.SelectedIndex = -1 Then Exit Sub
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -334,9 +335,12 @@ Public Class frm_Progetta_CTIR15
         disegnatore.Colore = Color.FromArgb(32, 32, 32)
         disegnatore.OverRideColor = False
         disegnatore.Disegna(g, New Rectangle(0, 0, w, h), 0.75, False, False)
+        g.Dispose()
 
         PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
+        Dim vecchia As Image = PictureBox1.Image
         PictureBox1.Image = bmp
+        If vecchia IsNot Nothing Then vecchia.Dispose()
 
 
     End Sub
