@@ -31,7 +31,7 @@ Public Class frm_Progetta_Vetro
         If Panel1.Visible = True Then
             If Convert.ToDouble(txtSInter.Value) <= 0 Then
                 MsgBox(My.Resources.Resources.Spessore_intercapedine_non_acc, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
-                txtsVetro.Focus()
+                txtSInter.Focus()
                 Exit Sub
             End If
         End If
