@@ -249,6 +249,7 @@ Public Class frm_ResistenzaSuperficiale
         ' with the previous field values.
         Calcolo()
 
+        Err.Clear()
         If chkEsterna.Checked Then
             ' The returned id replaces the one passed in, so the caller can read the stored
             ' material back. rse must already be computed by Calcolo above.
@@ -256,6 +257,11 @@ Public Class frm_ResistenzaSuperficiale
         End If
         If chkInterna.Checked Then
             idMaterialeI = Archivi.Elementi.clCollezioneMateriali.AggiornaAdduttanzeI(nomeDB, Tmi_rse_rsi, EpsilonI_rse_rsi, cmbDirezioneFlusso_rse_rsi, VelocitaVento_rse_rsi, cmbDirezioneFlusso.Text, rsi)
+        End If
+
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, vbExclamation, My.Resources.Attenzione)
+            Exit Function
         End If
 
         Registra = True
