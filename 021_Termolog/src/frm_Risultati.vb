@@ -218,13 +218,13 @@ Public Class frm_Risultati
 
         Me.valore = opaca.Ue_MuroTrombe
         If Single.IsInfinity(CSng(Me.valore)) Or Single.IsNaN(CSng(Me.valore)) = True Then Me.valore = 0
-        Me.RigaRisultati(My.Resources.Trasmittanza_termica_esterna_t, "Ue", Me.valore, "#,##0.000", "m²K/W", Me.rigaGrigia)
+        Me.RigaRisultati(My.Resources.Trasmittanza_termica_esterna_t, "Ue", Me.valore, "#,##0.000", "W/(m²K)", Me.rigaGrigia)
         Me.aggiungiRiga()
         If Not Me.rigaGrigia Then Me.rigaGrigia = True Else Me.rigaGrigia = False
 
         Me.valore = opaca.Ui_MuroTrombe
         If Single.IsInfinity(CSng(Me.valore)) Or Single.IsNaN(CSng(Me.valore)) = True Then Me.valore = 0
-        Me.RigaRisultati(My.Resources.Trasmittanza_termica_interna_t, "Ui", Me.valore, "#,##0.000", "m²K/W", Me.rigaGrigia)
+        Me.RigaRisultati(My.Resources.Trasmittanza_termica_interna_t, "Ui", Me.valore, "#,##0.000", "W/(m²K)", Me.rigaGrigia)
         Me.aggiungiRiga()
         If Not Me.rigaGrigia Then Me.rigaGrigia = True Else Me.rigaGrigia = False
 
