@@ -75,8 +75,18 @@ Partial Public Class frm_Tubo
             End If
         End If
 
-        ' Validation only covers description, length, diameter and U. Any other bad field makes
-        ' its assignment in SalvaTubo fail silently, and the dialog still returns OK.
+        ' Lambda, diameter, layer count and imposed U fields that can be edited must be numeric,
+        ' otherwise their assignment in SalvaTubo would fail silently.
+        For Each campo As Control In New Control() {txtLambdaG, txtLambda1, txtLambda2, txtLambda3, txtLambda4, txtLambda5, txtLambda6, _
+            txtD1, txtD2, txtD3, txtD4, txtD5, txtD6, cmbNStratiIsolanti, txtUiImposta, txtUeImposta}
+            If campo.Enabled AndAlso Not IsNumeric(campo.Text) Then
+                MsgBox(My.Resources.E_necessario_controllare_il_va, vbExclamation, My.Resources.Attenzione)
+                TabControl1.SelectedIndex = 1
+                campo.Focus()
+                Exit Sub
+            End If
+        Next
+
         SalvaTubo()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
