@@ -624,7 +624,7 @@ Public Class frm_TuboAria
     Calcola_U()
   End Sub
 
-  Private Sub KeyPress_NumericTextBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDint.KeyPress, txtv.KeyPress, txtq.KeyPress, txtLunghezza.KeyPress, txtAltezza.KeyPress, txtBase.KeyPress, txtLambdad.KeyPress
+  Private Sub KeyPress_NumericTextBox(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtDint.KeyPress, txtv.KeyPress, txtq.KeyPress, txtLunghezza.KeyPress, txtAltezza.KeyPress, txtBase.KeyPress, txtLambdad.KeyPress, txtSpessore.KeyPress
     e.Handled = Strumenti.Decimali.txtNumbersWithDecimalOnly(e.KeyChar, CType(sender, TextBox).Text, Trim(Strumenti.Programma.Sep_Dec))
   End Sub
   Private Sub KeyPress_NumericTextBox_NEGATIVO(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
