@@ -204,7 +204,7 @@ Public Class frmListaCogeneratori
 
             Case System.Windows.Forms.Keys.Delete 'Cancellazione con tasto CANC
 
-                btnDel.PerformClick()
+                If Not TypeOf Me.ActiveControl Is System.Windows.Forms.TextBox Then btnDel.PerformClick()
 
 
         End Select
