@@ -105,6 +105,7 @@ Partial Public Class frmView
                     MostraElementiArchivio(-1)
                     TrovaStruttura(frmF.IDStruttura)
                 End If
+                frmF.Dispose()
             Case Me.TabPONTI.Name
                 If FEM = True Then
                     ' Stops before launching anything if the FEM bridge module is not enabled.
@@ -126,7 +127,9 @@ Partial Public Class frmView
                         PS.Arguments &= "nomedb=" & """" & ClGlobal.File_DB & """"
                     End If
                     Dim PR As New Process
+                    Err.Clear()
                     PR = Process.Start(PS)
+                    If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                     ' Blocks this window until the external tool closes. No list refresh follows
                     ' on this branch.
                     PR.WaitForExit()
@@ -146,6 +149,7 @@ Partial Public Class frmView
                             MostraElementiArchivio(-1)
                             TrovaStruttura(FrmP.IDPonte)
                         End If
+                        FrmP.Dispose()
                     Else
                         Dim FrmP As New frm_Ponte2(progettoCorrente, 0, nomeDB.ToLower = Programma.Nome_db.ToLower, False, folderTemp, False)
                         FrmP.ShowDialog(Me)
@@ -153,6 +157,7 @@ Partial Public Class frmView
                             MostraElementiArchivio(-1)
                             TrovaStruttura(FrmP.IDPonte)
                         End If
+                        FrmP.Dispose()
                     End If
                 End If
             Case Me.TabPRECALCOLATE.Name
@@ -175,6 +180,7 @@ Partial Public Class frmView
                     MostraElementiArchivio(-1)
                     TrovaStruttura(frm.IDStruttura)
                 End If
+                frm.Dispose()
 #End Region
             Case Me.TabCOMBUSTIBILI.Name
                 Dim frm As New frm_Combustibili(0, progettoCorrente)
@@ -198,6 +204,7 @@ Partial Public Class frmView
                 AdvTree1.ClearAndDisposeAllNodes()
                 MostraElementiArchivio(-1)
         End Select
+        If frmPRO IsNot Nothing Then frmPRO.Dispose()
     End Sub
 
     ''' <summary>
@@ -346,7 +353,9 @@ Partial Public Class frmView
                         PS.Arguments &= " "
                         PS.Arguments &= "nomedb=" & """" & nomeDB & """"
                         Dim PR As New Process
+                        Err.Clear()
                         PR = Process.Start(PS)
+                        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
                         PR.WaitForExit()
                         PR = Nothing
                         PS = Nothing
@@ -376,6 +385,7 @@ Partial Public Class frmView
                     If frm.HoRegistrato_Cancellato_Qualcosa = True Then
                         MostraElementiArchivio(IDelemento)
                     End If
+                    frm.Dispose()
 
                 Case Me.TabCOMBUSTIBILI.Name
                     IDelemento = Math.Abs(IDelemento)
@@ -404,6 +414,9 @@ Partial Public Class frmView
                         End If
                     End Using
             End Select
+            If frmPRO IsNot Nothing Then frmPRO.Dispose()
+            If frmFI3 IsNot Nothing Then frmFI3.Dispose()
+            If frmP2 IsNot Nothing Then frmP2.Dispose()
         ElseIf IDelemento = 0 Then
             MsgBox(My.Resources.L_elemento_non_è_stato_selezio, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
