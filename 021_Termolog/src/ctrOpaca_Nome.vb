@@ -535,7 +535,7 @@ Public Class ctrOpaca_Nome
             PanelPavimento_btrg.Enabled = False
         End If
 
-        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.TERRENO AndAlso ClGlobal.prog.IsLombardia Then
+        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = ClGlobal.E_VERSO.TERRENO AndAlso ClGlobal.prog IsNot Nothing AndAlso ClGlobal.prog.IsLombardia Then
             PanelTerreno.Show()
             PanelTerreno.Enabled = True
         Else

@@ -307,7 +307,7 @@ Partial Public Class frm_Progetta
         End If
 
         ' AndAlso reads progettoCorrente only when the direction is 1.
-        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = 1 AndAlso progettoCorrente.IsLombardia = True Then
+        If ClGlobal.VERSO_DaStringaAEnum(cmbDisperdeVerso.Text) = 1 AndAlso progettoCorrente IsNot Nothing AndAlso progettoCorrente.IsLombardia = True Then
             PanelTerreno.Show()
             PanelTerreno.Enabled = True
         Else
@@ -565,7 +565,7 @@ Partial Public Class frm_Progetta
             Dim listaCodici As List(Of String) = Nothing
             Dim listaNomi As List(Of String) = Archivi.Elementi.clCollezioneOpache.GetListaNomi(nomeDb, False, Nothing, listaCodici)
 
-            Dim f As New frmArchiviDuplica
+            Using f As New frmArchiviDuplica
 
             For i As Integer = 0 To Me.cmbDisperdeVerso.Items.Count - 1
                 f.cmbVerso.Items.Add(Me.cmbDisperdeVerso.Items(i).ToString)
@@ -616,6 +616,7 @@ Partial Public Class frm_Progetta
             Else
                 Exit Sub
             End If
+            End Using
         Else
             nuonum = nomeNuovo
         End If

@@ -352,7 +352,7 @@ Partial Public Class frm_ProgettaNew
             If nomeNuovo = "" Then
                 Dim listaCodici As List(Of String) = Nothing
                 Dim listaNomi As List(Of String) = clCollezioneOpache.GetListaNomi(nomeDb, False, Nothing, listaCodici)
-                Dim frmDuplica As New frmArchiviDuplica
+                Using frmDuplica As New frmArchiviDuplica
                 For i As Integer = 0 To ctrOpaca_Nome1.cmbDisperdeVerso.Items.Count - 1
                     frmDuplica.cmbVerso.Items.Add(ctrOpaca_Nome1.cmbDisperdeVerso.Items(i).ToString())
                 Next
@@ -385,6 +385,7 @@ Partial Public Class frm_ProgettaNew
                 Else
                     Exit Sub
                 End If
+                End Using
             Else
                 nome = nomeNuovo
             End If
