@@ -13,6 +13,7 @@ Partial Class frm_Progetta
   Private p_spessore As Single
   Private p_k As Single
   Private p_VerificaDiGlaser As VerificaGlaser
+  Private p_GraficaForm As Graphics
 
 
 Private Sub Calcolo_VerificaGlaser()
@@ -36,9 +37,11 @@ Private Sub Calcolo_VerificaGlaser()
 
   ' The buffer from the previous call is released before a new one is allocated on each redraw.
   If Me.contesto IsNot Nothing Then Me.contesto.Dispose()
+  If Me.p_GraficaForm IsNot Nothing Then Me.p_GraficaForm.Dispose()
   Me.context = BufferedGraphicsManager.Current
   Me.context.MaximumBuffer = New Size(Me.PicGlaser.Width + 1, Me.PicGlaser.Height + 1)
-  Me.contesto = Me.context.Allocate(Me.CreateGraphics, New Rectangle(0, 0, Me.Width, Me.Height))
+  Me.p_GraficaForm = Me.CreateGraphics
+  Me.contesto = Me.context.Allocate(Me.p_GraficaForm, New Rectangle(0, 0, Me.Width, Me.Height))
 
   ' The boundary conditions are tied to this structure and to the heating season months.
   With p_Cc
@@ -211,7 +214,10 @@ Private Sub Calcolo_VerificaGlaser()
     Formato = New StringFormat
     Formato.LineAlignment = StringAlignment.Center
     contesto.Graphics.DrawString(My.Resources.Temperatura_C, Temperatura.FontTesti, Brushes.RoyalBlue, xASxFreccia + 20, yInFreccia, Formato)
-    contesto.Graphics.DrawLine(New Pen(Color.RoyalBlue, 2), xASxFreccia, yInFreccia, xASxFreccia + 20, yInFreccia)
+    Using pennaT As New Pen(Color.RoyalBlue, 2)
+      contesto.Graphics.DrawLine(pennaT, xASxFreccia, yInFreccia, xASxFreccia + 20, yInFreccia)
+    End Using
+    Formato.Dispose()
   End If
 
   'FASE DI DISEGNO PRESSIONE
@@ -297,14 +303,19 @@ Private Sub Calcolo_VerificaGlaser()
       yInFreccia = yInFreccia + 10
     End If
     'Disegno della Freccia Pressione
-    Dim Formato2 As New StringFormat
+    Using Formato2 As New StringFormat
     Formato2.LineAlignment = StringAlignment.Center
     contesto.Graphics.DrawString(My.Resources.Pressione_di_vapore_Pa, pressione.FontTesti, Brushes.RoyalBlue, xASxFreccia + 20, yInFreccia, Formato2)
-    contesto.Graphics.DrawLine(New Pen(Color.Green, 2), xASxFreccia, yInFreccia, xASxFreccia + 20, yInFreccia)
+    Using pennaV As New Pen(Color.Green, 2)
+      contesto.Graphics.DrawLine(pennaV, xASxFreccia, yInFreccia, xASxFreccia + 20, yInFreccia)
+    End Using
     ' The saturation legend line goes 10 px below the vapour line.
     yInFreccia = yInFreccia + 10
     contesto.Graphics.DrawString(My.Resources.Pressione_di_saturazione_Pa, pressione.FontTesti, Brushes.RoyalBlue, xASxFreccia + 20, yInFreccia, Formato2)
-    contesto.Graphics.DrawLine(New Pen(Color.Red, 2), xASxFreccia, yInFreccia, xASxFreccia + 20, yInFreccia)
+    Using pennaS As New Pen(Color.Red, 2)
+      contesto.Graphics.DrawLine(pennaS, xASxFreccia, yInFreccia, xASxFreccia + 20, yInFreccia)
+    End Using
+    End Using
   End If
   Me.PicGlaser.Refresh()
 
