@@ -283,6 +283,7 @@ Partial Public Class frm_Progetta
         ' Alternating stripes start with WhiteSmoke on row 1.
         For riga As Integer = 1 To foglioSfasamento.RowCount
             pari = Not (pari)
+            If foglioSfasamento(riga, 2).Text = "-" Then Continue For
             If pari Then
                 foglioSfasamento.RowStyles(riga).BackColor = Color.WhiteSmoke
             Else
