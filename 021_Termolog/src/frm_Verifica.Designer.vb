@@ -554,7 +554,7 @@ Partial Class frm_Verifica
         Me.ChartControl1.Legend.Visible = CType(resources.GetObject("ChartControl1.Legend.Visible"), Boolean)
         Me.ChartControl1.Localize = Nothing
         Me.ChartControl1.Name = "ChartControl1"
-        Me.ChartControl1.PrimaryXAxis.DateTimeFormat = "mmm"
+        Me.ChartControl1.PrimaryXAxis.DateTimeFormat = "MMM"
         Me.ChartControl1.PrimaryXAxis.DesiredIntervals = 12
         Me.ChartControl1.PrimaryXAxis.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ChartControl1.PrimaryXAxis.ForeColor = System.Drawing.Color.Black
