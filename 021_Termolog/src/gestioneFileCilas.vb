@@ -71,8 +71,9 @@ Public Class gestioneFileCilas
 
             Dim pathEseguibile As String = PercorsoEseguibile("Cilas110.exe")
             If pathEseguibile <> "" Then
+                Err.Clear()
                 Process.Start(pathEseguibile)
-                Return True
+                Return Err.Number = 0
             End If
         End If
 
@@ -104,7 +105,12 @@ Public Class gestioneFileCilas
             Dim myProcess As New Process()
             myProcess.StartInfo.FileName = pathEseguibile
             myProcess.StartInfo.Arguments = """" & file & """ """ & filetrm & """ termolog"
+            Err.Clear()
             myProcess.Start()
+            If Err.Number <> 0 Then
+                myProcess.Dispose()
+                Return False
+            End If
 
             myProcess.WaitForExit()
 
@@ -112,6 +118,7 @@ Public Class gestioneFileCilas
                 'salvo e rileggo
                 salvato = True
             End If
+            myProcess.Dispose()
 
             Return True
 
