@@ -69,6 +69,10 @@ Public Class gestioneFileCompensi
         If String.IsNullOrEmpty(fileJSON) Then
             OK = GestoreFile.ApriCompensi()
         Else
+            If Not IO.File.Exists(fileJSON) Then
+                MsgBox("Il file " & fileJSON & " non esiste", MsgBoxStyle.Information, My.Resources.Attenzione)
+                Return
+            End If
             OK = GestoreFile.ApriCompensi(fileJSON, False)
         End If
 
@@ -86,8 +90,9 @@ Public Class gestioneFileCompensi
 
             Dim pathEseguibile As String = PercorsoEseguibile("Compensi.exe")
             If pathEseguibile <> "" Then
+                Err.Clear()
                 Process.Start(pathEseguibile)
-                Return True
+                Return Err.Number = 0
             End If
         End If
 
@@ -120,7 +125,12 @@ Public Class gestioneFileCompensi
             Dim myProcess As New Process
             myProcess.StartInfo.FileName = pathEseguibile
             myProcess.StartInfo.Arguments = """" & file & """ """ & Archivi.Compensi.HelperCompensi.SottoCartellaTemp & """"
+            Err.Clear()
             myProcess.Start()
+            If Err.Number <> 0 Then
+                myProcess.Dispose()
+                Return False
+            End If
 
             myProcess.WaitForExit()
 
@@ -129,6 +139,7 @@ Public Class gestioneFileCompensi
                 salvato = True
             End If
 
+            myProcess.Dispose()
             Return True
 
         End If
