@@ -76,12 +76,12 @@ Public Class gestioneFileTitanium
     ''' avviaTitanium False, the package is only built and nothing is started.
     ''' </summary>
     Public Sub crea(ByVal quale As E_MODULO_TRAVILOG, progettoCorrente As clProgetto, GUID_UI As String, Optional avviaTitanium As Boolean = True)
-        ' Under On Error Resume Next, any statement that raises an error is skipped and the next
-        ' one runs. A template that lacks one of the XPath nodes below makes SelectSingleNode
+        ' The template fields are filled under On Error Resume Next, where any statement that
+        ' raises an error is skipped and the next one runs. A template that lacks one of the XPath nodes below makes SelectSingleNode
         ' return Nothing, so that single assignment is dropped and the template's own value stays
-        ' in the package. A failure in Delete, Copy, Load, Save or Comprimi does not stop the
-        ' later steps either, and the caller is never told.
-        On Error Resume Next
+        ' in the package. Delete, Copy, Load, Save, Comprimi and the launch run under
+        ' On Error GoTo 0, so a failure there stops crea and reaches the caller.
+        On Error GoTo 0
         ' Without the templates folder nothing is produced and the method returns silently. Temp
         ' and any earlier packages stay untouched.
         If Not Directory.Exists(pFolderTemplate) Then Exit Sub
@@ -106,6 +106,7 @@ Public Class gestioneFileTitanium
 
                 Dim xmlClassificazione As New System.Xml.XmlDocument
                 xmlClassificazione.Load(pFolderTemp & "\Classificazione.xml")
+                On Error Resume Next
 
                 ' Only the two classification values reach this branch, so Else always means
                 ' Semplificato.
@@ -190,6 +191,7 @@ Public Class gestioneFileTitanium
 
                 ' The filled document must be saved over the copied template before Comprimi runs.
                 ' Otherwise the archive would carry the unfilled template.
+                On Error GoTo 0
                 xmlClassificazione.Save(pFolderTemp & "\Classificazione.xml")
 
                 ' The archive is written into the same folder that is being compressed.
@@ -227,6 +229,7 @@ Public Class gestioneFileTitanium
 
                 Dim xmlTirante As New System.Xml.XmlDocument
                 xmlTirante.Load(pFolderTemp & "\Progetto.xml")
+                On Error Resume Next
 
                 'carico i dati del progettista strutture
                 Dim AnagraficaPstrutture As New Archivi.Elementi.clAnagrafica
@@ -302,6 +305,7 @@ Public Class gestioneFileTitanium
                     xmlTirante.SelectSingleNode("/Progetto/Proprieta/Email").InnerText = Aprop.email
                 End If
 
+                On Error GoTo 0
                 xmlTirante.Save(pFolderTemp & "\Progetto.xml")
 
                 ' The Rinforzi packages go to cartellaSetup, while Classificazione.ClX stays
@@ -347,6 +351,7 @@ Public Class gestioneFileTitanium
 
                 Dim xmlSolaio As New System.Xml.XmlDocument
                 xmlSolaio.Load(pFolderTemp & "\Progetto.xml")
+                On Error Resume Next
 
                 'carico i dati del progettista strutture
                 Dim AnagraficaPstrutture As New Archivi.Elementi.clAnagrafica
@@ -437,6 +442,7 @@ Public Class gestioneFileTitanium
                     xmlSolaio.SelectSingleNode("/Progetto/Proprieta/Email").InnerText = Aprop.email
                 End If
 
+                On Error GoTo 0
                 xmlSolaio.Save(pFolderTemp & "\Progetto.xml")
 
                 Zip.Comprimi(pFolderTemp, "*.*", cartellaSetup & "\Solaio.SolaX", True, "", Nothing, False)
