@@ -171,9 +171,10 @@ Partial Public Class importaXMLv5
             prog.EdificioNonDotatoDiImpianto_TRA_2013 = Not CBool(datiGenerali.trasportoPersoneCose)
 
             ' The XML classification is 1-based and the project's is 0-based, so 1 becomes 0 and 3
-            ' becomes 2. A value of 0 gives -1 here; zones clamp negatives to E further down, but
-            ' this line does not.
+            ' becomes 2. A value of 0 gives -1 here, which falls back to E as the zones do further
+            ' down.
             prog.Classificazione = CInt(datiGenerali.classificazioneDPR412) - 1
+            If prog.Classificazione < 0 Then prog.Classificazione = Archivi.clProgetto.E_CLASSIFICAZIONE.E_1_1
 
             prog.Dati_Aggiuntivi_Edificio.Foglio = CStr(datiGenerali.datiCatastali.foglio)
             prog.Dati_Aggiuntivi_Edificio.Particella = CStr(datiGenerali.datiCatastali.particella)
@@ -197,6 +198,7 @@ Partial Public Class importaXMLv5
 
                 Dim nomeFileImage = System.IO.Path.Combine(folderTemp, "imgCopertina.png")
                 immagineCopertina.Save(nomeFileImage)
+                immagineCopertina.Dispose()
 
                 prog.Immagine = System.IO.Path.GetFileName(nomeFileImage)
 
@@ -1402,7 +1404,7 @@ Partial Public Class importaXMLv5
                     End If
 
 
-                    clSolareSoletermico.Acc_Tetas = 50.0F
+                    If IsNothing(verificaAccumuloSolare) Then clSolareSoletermico.Acc_Tetas = 50.0F
 
                     ' Monthly solar shares are fixed at 50 for both DHW and heating, like the
                     ' annual fractions set above.
@@ -2735,8 +2737,8 @@ Partial Public Class importaXMLv5
                 finestraIMP.IndicatiDallUtenteVetroTelaio = True
                 finestraIMP.IndicatiDallUtenteValoriFinali = True
 
-                ' The name is cleaned here, and the dictionary key set further down uses this
-                ' cleaned name, while the duplicate check above uses the raw name.
+                ' The name is cleaned here, while the dictionary key set further down keeps the
+                ' raw name used by the duplicate check above and by the dispersion lookup.
                 finestraIMP.Nome = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(serramento.nome, False)
 
                 progressivoOpache(5) += 1
@@ -2863,10 +2865,8 @@ Partial Public Class importaXMLv5
                 End If
                 finestraIMP.writeOnDB(nomefiledb, False, False, False, Nothing)
 
-                ' Dictionary.Add raises on a duplicate cleaned name. The error is skipped and the
-                ' first window stays in the dictionary, although the later one is already written
-                ' and counted.
-                dictionaryFinestre.Add(finestraIMP.Nome, finestraIMP)
+                ' Keyed by the raw XML name, so duplicates are already skipped by the check above.
+                dictionaryFinestre.Add(serramento.nome, finestraIMP)
 
                 serramentiEXT += 1
 
@@ -2947,19 +2947,16 @@ Partial Public Class importaXMLv5
                 condizione = False
                 ' indexZona and indexLocale are declared without an initializer inside the loop,
                 ' so in VB they keep their values from the previous iteration. When no room
-                ' matches, a surface is created on the zone and room of the previous dispersion;
-                ' on the first dispersion both start at 0.
+                ' matches, the dispersion is skipped.
                 Dim indexZona As Integer
                 Dim indexLocale As Integer
                 ' Zones are read 1-based up to gb_numZone.
                 Dim lunghezza As Integer = prog.IstanzaProprieta.gb_numZone
 
                 For y As Integer = 1 To lunghezza
-                    ' The zone match is a case-insensitive substring test, so a description
-                    ' containing "Zona 10" also matches a zone named "Zona 1", and the first zone
-                    ' in order wins. The room match is exact and case-sensitive, and room index 0
-                    ' is never checked.
-                    If dispersione.zonaDescrizione.ToLower.Contains(prog.IstanzaProprieta.gb_Zone(y).Nome.ToLower) Then
+                    ' The zone match is a case-insensitive equality test. The room match is exact
+                    ' and case-sensitive, and room index 0 is never checked.
+                    If dispersione.zonaDescrizione.ToLower = prog.IstanzaProprieta.gb_Zone(y).Nome.ToLower Then
 
                         For x As Integer = 1 To prog.IstanzaProprieta.gb_Zone(y).Locali_Nomi.Count - 1
                             If prog.IstanzaProprieta.gb_Zone(y).Locali_Nomi(x) = dispersione.locale Then
@@ -2976,6 +2973,7 @@ Partial Public Class importaXMLv5
                     If condizione Then Exit For
 
                 Next
+                If condizione = False Then Continue For
 
 
                 ' Val reads the leading number, so text without one gives 0. Values from 181 to
