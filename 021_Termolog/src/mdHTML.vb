@@ -146,7 +146,7 @@ Module mdHTML
         Dim stringa As String
         stringa = "<br />"
         If nrighe > 1 Then
-            For i As Integer = 1 To nrighe
+            For i As Integer = 2 To nrighe
                 stringa = stringa & "<br />"
             Next
         End If

@@ -130,7 +130,7 @@ Module mdHTML
         Dim stringaRigaVuota As String = "<br />"
         ' Zero or a negative count still writes a single break.
         If nrighe > 1 Then
-            For i = 1 To nrighe
+            For i = 2 To nrighe
                 stringaRigaVuota = stringaRigaVuota + "<br />"
             Next
         End If
