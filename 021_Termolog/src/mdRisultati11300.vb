@@ -124,6 +124,7 @@ Module mdRisultati11300
 
         Dim frmStampa As New frmStampa_Involucro(IstanzaInvolucro, Edificio, foldertemp)
         frmStampa.ShowDialog()
+        frmStampa.Dispose()
         frmStampa = Nothing
 
     End Sub

@@ -96,8 +96,10 @@ Module mdRisultati11660
         frmStampa.ShowDialog()
         ' Abort is read after ShowDialog returns, when the report window has closed.
         If frmStampa.Abort = True Then
+            frmStampa.Dispose()
             Exit Sub
         End If
+        frmStampa.Dispose()
         frmStampa = Nothing
 
     End Sub
