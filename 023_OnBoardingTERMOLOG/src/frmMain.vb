@@ -186,7 +186,13 @@ Public Class frmMain
         f1 = System.IO.Path.Combine(fr, "archiviotesti.sdf")
         f2 = System.IO.Path.Combine(dp, "archiviotesti.sdf")
 
-        If (System.IO.File.Exists(f2) = True) Then IO.File.Copy(f2, Archivi_calcolaOld(f2))
+        If (System.IO.File.Exists(f2) = True) Then
+            Dim old = Archivi_calcolaOld(f2)
+            IO.File.Copy(f2, old)
+            If (System.IO.File.Exists(old)) Then
+                System.IO.File.Delete(f2)
+            End If
+        End If
 
         IO.File.Copy(f1, f2)
 
@@ -614,11 +620,11 @@ Public Class frmMain
     Private Sub chkCIC_CheckedChanged(sender As Object, e As EventArgs) Handles chkCIC.CheckedChanged
         ' The two products are exclusive: checking one clears the other, but both may be left
         ' unchecked.
-        If (chkCPM.Checked = True) Then chkCPM.Checked = False
+        If (chkCIC.Checked = True AndAlso chkCPM.Checked = True) Then chkCPM.Checked = False
     End Sub
 
     Private Sub chkCPM_CheckedChanged(sender As Object, e As EventArgs) Handles chkCPM.CheckedChanged
-        If (chkCIC.Checked = True) Then chkCIC.Checked = False
+        If (chkCPM.Checked = True AndAlso chkCIC.Checked = True) Then chkCIC.Checked = False
     End Sub
     Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
