@@ -289,9 +289,9 @@ Namespace Archivio
         ''' <param name="reader">processo di lettura xml</param>
         ''' <remarks></remarks>
         Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-            ' Any failing statement is skipped, so a damaged chapter loads partly filled and no
-            ' exception is raised.
-            On Error Resume Next
+            ' Any exception stops reading and reaches the caller, so a damaged chapter is not
+            ' loaded as if whole.
+            On Error GoTo 0
             If reader.Name = "capitolo" Then
                 reader.ReadStartElement()
 
@@ -363,7 +363,7 @@ Namespace Archivio
         ''' <param name="writer">processo di scrittura</param>
         ''' <remarks></remarks>
         Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             writer.WriteStartElement("capitolo")
             writer.WriteElementString("codice", Me.Codice)
             writer.WriteElementString("descrizione", Me.Descrizione)
@@ -508,9 +508,9 @@ Namespace Archivio
         ''' <param name="reader">processo di lettura xml</param>
         ''' <remarks></remarks>
         Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-            ' Any failing statement is skipped, so a damaged paragraph loads partly filled and no
-            ' exception is raised.
-            On Error Resume Next
+            ' Any exception stops reading and reaches the caller, so a damaged paragraph is not
+            ' loaded as if whole.
+            On Error GoTo 0
             If reader.Name = "paragrafo" Then
                 reader.ReadStartElement()
 
@@ -559,7 +559,7 @@ Namespace Archivio
         ''' <param name="writer">processo di scrittura</param>
         ''' <remarks></remarks>
         Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             ' Paragraphs hold only photos. No nested paragrafi element is written.
             writer.WriteStartElement("paragrafo")
             writer.WriteElementString("codice", Me.Codice)
@@ -655,7 +655,7 @@ Namespace Archivio
         ''' <param name="reader">processo di lettura xml</param>
         ''' <remarks></remarks>
         Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-            On Error Resume Next
+            On Error GoTo 0
             ' Reading starts only on a foto start tag.
             If reader.Name = "foto" And reader.NodeType = XmlNodeType.Element Then
                 reader.ReadStartElement()
@@ -680,7 +680,7 @@ Namespace Archivio
         ''' <param name="writer">processo di scrittura</param>
         ''' <remarks></remarks>
         Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             ' The four fields are written even when they are Nothing, which keeps the positional
             ' read in ReadXml aligned.
             writer.WriteStartElement("foto")

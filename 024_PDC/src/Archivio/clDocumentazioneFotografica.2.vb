@@ -56,7 +56,7 @@ Namespace Archivio
         End Function
 
         Public Sub ReadXml(reader As XmlReader) Implements IXmlSerializable.ReadXml
-            On Error Resume Next
+            On Error GoTo 0
             If reader.Name = "capitolo" Then
                 reader.ReadStartElement()
                 ' ReadElementContentAsString takes whatever element is current without checking
@@ -105,9 +105,8 @@ Namespace Archivio
         End Sub
 
         Public Sub WriteXml(writer As XmlWriter) Implements IXmlSerializable.WriteXml
-            ' Any exception is skipped and writing goes on with the next statement, so no error
-            ' reaches the caller.
-            On Error Resume Next
+            ' Any exception stops writing and reaches the caller.
+            On Error GoTo 0
             writer.WriteStartElement("capitolo")
             writer.WriteElementString("codice", codice)
             writer.WriteElementString("descrizione", descrizione)
@@ -166,7 +165,7 @@ Namespace Archivio
         End Function
 
         Public Sub ReadXml(reader As XmlReader) Implements IXmlSerializable.ReadXml
-            On Error Resume Next
+            On Error GoTo 0
             If reader.Name = "paragrafo" Then
                 reader.ReadStartElement()
                 Codice = reader.ReadElementContentAsString
@@ -193,7 +192,7 @@ Namespace Archivio
         End Sub
 
         Public Sub WriteXml(writer As XmlWriter) Implements IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             writer.WriteStartElement("paragrafo")
             writer.WriteElementString("codice", codice)
             writer.WriteElementString("descrizione", descrizione)
@@ -257,7 +256,7 @@ Namespace Archivio
         End Function
 
         Public Sub ReadXml(reader As XmlReader) Implements IXmlSerializable.ReadXml
-            On Error Resume Next
+            On Error GoTo 0
             If reader.Name = "foto" And reader.NodeType = XmlNodeType.Element Then
                 reader.ReadStartElement()
                 ' Fields are read by position, in the same order WriteXml writes them.
@@ -270,7 +269,7 @@ Namespace Archivio
         End Sub
 
         Public Sub WriteXml(writer As XmlWriter) Implements IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             writer.WriteStartElement("foto")
             ' Properties still Nothing are written as empty elements and read back as empty
             ' strings.
