@@ -25,6 +25,7 @@ Namespace Archivio
         End Sub
         Public Function Clone() As Object Implements ICloneable.Clone
             Dim p As New clTabellaCheck
+            p.tipo = tipo
             p.Check.AddRange(Check)
             p.Testo.AddRange(Testo)
             Return p
