@@ -100,7 +100,7 @@ Namespace ProgettoPDC
         ''' </summary>
         Public Function TryGetConnessione(lista As List(Of String)) As Boolean
             On Error Resume Next
-            If Me(0).guidZona = "-" Then
+            If Me.Count > 0 AndAlso Me(0).guidZona = "-" Then
                 Return True
             End If
 
