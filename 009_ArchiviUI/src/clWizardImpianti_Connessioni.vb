@@ -116,13 +116,14 @@
             If reader.Name = "TC" Then
                 ' "n" decides how many "C" elements are read before the closing "TC" tag.
                 Dim ns As Integer = reader.GetAttribute("n")
+                Dim vuoto As Boolean = reader.IsEmptyElement
                 reader.ReadStartElement("TC")
                 For i As Integer = 1 To ns
                     Dim h As clWizardImpianti_Connessione = New clWizardImpianti_Connessione
                     h.ReadXml(reader)
                     Me.Add(h)
                 Next
-                reader.ReadEndElement()
+                If Not vuoto Then reader.ReadEndElement()
             End If
         End Sub
 

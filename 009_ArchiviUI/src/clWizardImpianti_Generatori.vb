@@ -88,7 +88,7 @@
                     gg.ReadXml(reader)
                     Me.Add(gg)
                 Next
-                If reader.Name = "ds" Then
+                If reader.Name = "gg" Then
                     If reader.NodeType = System.Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
                 End If
             End If
@@ -165,13 +165,14 @@
                 ' The count in "n" decides how many "T" elements are read before the closing "TS"
                 ' tag.
                 Dim ns As Integer = reader.GetAttribute("n")
+                Dim vuoto As Boolean = reader.IsEmptyElement
                 reader.ReadStartElement("TS")
                 For i As Integer = 1 To ns
                     Dim h As clWizardImpianti_TerminaleDiGeneratore = New clWizardImpianti_TerminaleDiGeneratore
                     h.ReadXml(reader)
                     Me.Add(h)
                 Next
-                reader.ReadEndElement()
+                If Not vuoto Then reader.ReadEndElement()
             End If
         End Sub
 
