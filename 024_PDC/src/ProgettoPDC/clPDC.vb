@@ -401,10 +401,8 @@ Namespace ProgettoPDC
     ''' </summary>
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements IXmlSerializable.ReadXml
 
-        ' Any exception, such as a non-boolean text given to CBool, is swallowed and reading
-        ' continues from wherever the reader stopped. A malformed file can therefore load
-        ' partially without any error.
-        On Error Resume Next
+        ' Any exception, such as a non-boolean text given to CBool, is passed to the caller.
+        On Error GoTo 0
 
         ' When the reader starts on an unnamed node, one Read moves it to the first element. If
         ' that element is not BonuSmart, nothing is read and all fields keep their current values.
@@ -614,7 +612,7 @@ Namespace ProgettoPDC
             If reader.Name = "S39" Then
                 costocombustibileVirtualeUnitario = Val(reader.ReadElementString)
             Else
-                costocombustibileVirtualeUnitario = 0
+                costocombustibileVirtualeUnitario = 0.89
             End If
             If reader.Name = "S40" Then
                 CostoIntervento = Val(reader.ReadElementString)
@@ -665,12 +663,11 @@ Namespace ProgettoPDC
     End Sub
 
     ''' <summary>
-    ''' Swallows errors like ReadXml, so a failure midway leaves a truncated document without an
-    ''' exception.
+    ''' Any error, such as one raised by a nested WriteXml, is passed to the caller.
     ''' </summary>
     Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements IXmlSerializable.WriteXml
 
-        On Error Resume Next
+        On Error GoTo 0
 
         writer.WriteStartElement("BonuSmart")
 
@@ -971,14 +968,12 @@ Namespace ProgettoPDC
 
     ''' <summary>
     ''' Deep copy through a binary round trip. Every object reachable from this instance, including
-    ''' rooms, structures and generators, must be serializable. Any failure is swallowed and the
-    ''' function then returns Nothing.
+    ''' rooms, structures and generators, must be serializable. Any failure is passed to the
+    ''' caller.
     ''' </summary>
     Public Function Clone() As Object Implements System.ICloneable.Clone
 
-        On Error Resume Next
-
-        On Error Resume Next
+        On Error GoTo 0
 
         Dim ms As New MemoryStream()
         Dim fmt As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
