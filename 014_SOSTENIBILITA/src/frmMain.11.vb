@@ -737,8 +737,8 @@ Partial Public Class frmMain
                 End If
 
                 ' Gains are scaled by hours: solar by DurataH/24 (720 h is 30 times the daily
-                ' value) and Qgn by DurataH/1000. A month with both heating and cooling hours gets
-                ' both factors one after the other.
+                ' value) and Qgn by DurataH/1000. A month with both heating and cooling hours is
+                ' scaled by its heating hours only.
                 .Qgn(Mese) = Superficie_Utile * .ApportiInterni
 
                 If ilProgetto.RisultatiAnte.DurataH(Mese) > 0 Then
@@ -746,9 +746,7 @@ Partial Public Class frmMain
                     .QsolA(Mese) *= ilProgetto.RisultatiAnte.DurataH(Mese) / 24
                     .QsolCop(Mese) *= ilProgetto.RisultatiAnte.DurataH(Mese) / 24
                     .Qgn(Mese) *= ilProgetto.RisultatiAnte.DurataH(Mese) / 1000
-                End If
-
-                If ilProgetto.RisultatiAnte.DurataC(Mese) > 0 Then
+                ElseIf ilProgetto.RisultatiAnte.DurataC(Mese) > 0 Then
                     .QsolO(Mese) *= ilProgetto.RisultatiAnte.DurataC(Mese) / 24
                     .QsolA(Mese) *= ilProgetto.RisultatiAnte.DurataC(Mese) / 24
                     .QsolCop(Mese) *= ilProgetto.RisultatiAnte.DurataC(Mese) / 24
@@ -889,9 +887,7 @@ Partial Public Class frmMain
                     .QsolA(Mese) *= ilProgetto.RisultatiAnte.DurataH(Mese) / 24
                     .QsolCop(Mese) *= ilProgetto.RisultatiAnte.DurataH(Mese) / 24
                     .Qgn(Mese) *= ilProgetto.RisultatiAnte.DurataH(Mese) / 1000
-                End If
-
-                If ilProgetto.RisultatiAnte.DurataC(Mese) > 0 Then
+                ElseIf ilProgetto.RisultatiAnte.DurataC(Mese) > 0 Then
                     .QsolO(Mese) *= ilProgetto.RisultatiAnte.DurataC(Mese) / 24
                     .QsolA(Mese) *= ilProgetto.RisultatiAnte.DurataC(Mese) / 24
                     .QsolCop(Mese) *= ilProgetto.RisultatiAnte.DurataC(Mese) / 24
@@ -1194,17 +1190,16 @@ Partial Public Class frmMain
 
             Next
 
-            ' Reset once per scenario; every generator below keeps adding its hours to these
-            ' totals.
-            Qio1 = 0
-            Qio2 = 0
-            Qio3 = 0
-
             For h As Integer = 0 To S.Generatori.Count - 1
 
                 cw = S.Generatori(h)
 
                 scritto = False
+
+                ' Reset for each generator, so the totals hold only this generator's hours.
+                Qio1 = 0
+                Qio2 = 0
+                Qio3 = 0
 
                 For k As Integer = 0 To cmbIGEDIFICIO
 
@@ -1299,7 +1294,6 @@ Partial Public Class frmMain
                             Case 3, 4, 5, 6
 
                             Case 7
-                                cw.Qwnd(k) *= cw.RendimentoCaldaia
 
                         End Select
 
@@ -1622,11 +1616,11 @@ Partial Public Class frmMain
                     If Not cop = 0 Then cw.wel = cw.qpdc / cop
 
                     ' The heat drawn from the source is load minus electric input. S.Snecessaria
-                    ' keeps the value of the last type-5 generator, while Sdisponibile is summed.
+                    ' and Sdisponibile are both summed over the type-5 generators.
                     cw.qTerm = cw.qpdc - cw.wel
 
-                    S.Snecessaria = cw.qTerm / (cw.Qter / 1000)
-                    cw.Snecessaria = S.Snecessaria
+                    cw.Snecessaria = cw.qTerm / (cw.Qter / 1000)
+                    S.Snecessaria += cw.Snecessaria
 
                     S.Sdisponibile += cw.Sdisponibile
 

@@ -275,15 +275,13 @@ Public Class clCalcolo
 
                 ' Solar gains are daily, so multiplying by hours/24 scales them to the month.
                 ' Internal gains times hours / 1000 give the monthly total. A month with both
-                ' heating and cooling hours gets both scalings in sequence.
+                ' heating and cooling hours is scaled by its heating hours only.
                 If risultatiAnte.DurataH(mesi) > 0 Then
                     .QsolO(mesi) *= risultatiAnte.DurataH(mesi) / 24
                     .QsolA(mesi) *= risultatiAnte.DurataH(mesi) / 24
                     .QsolCop(mesi) *= risultatiAnte.DurataH(mesi) / 24
                     .Qgn(mesi) *= risultatiAnte.DurataH(mesi) / 1000
-                End If
-
-                If risultatiAnte.DurataC(mesi) > 0 Then
+                ElseIf risultatiAnte.DurataC(mesi) > 0 Then
                     .QsolO(mesi) *= risultatiAnte.DurataC(mesi) / 24
                     .QsolA(mesi) *= risultatiAnte.DurataC(mesi) / 24
                     .QsolCop(mesi) *= risultatiAnte.DurataC(mesi) / 24
@@ -324,7 +322,7 @@ Public Class clCalcolo
         End If
 
         If SupAp > 0 Then
-            UFin = (UmediaFinestre * (SupAp - SupAm) - UFinProgetto * SupAm) / SupAp
+            UFin = (UmediaFinestre * (SupAp - SupAm) + UFinProgetto * SupAm) / SupAp
         End If
 
         If Single.IsNaN(U1) Then U1 = 0
@@ -346,7 +344,7 @@ Public Class clCalcolo
                         ' Shading is a percentage. A value of 25 leaves 75% of the radiation.
                         FattOmbrFisso = 1 - (OmbFin(ori.Key) / 100)
                     End If
-                    .QsolO(mesi) += ori.Value * FattOmbrFisso * IROL_e * Uopache * UMurature(ori.Key) * frt
+                    .QsolO(mesi) += ori.Value * FattOmbrFisso * IROL_e * Uopache * .Colore * frt
                 Next
                 IROL_e = .dct_Sole_per_beta_gamma(col("-")).H_GG_SenzaOstruzioni(mesi) / 3.6
                 .QsolCop(mesi) += (SupCop + SupVerde) * IROL_e * Uopache * ColoreCopertura * frt
@@ -390,9 +388,7 @@ Public Class clCalcolo
                     .QsolA(mesi) *= risultatiAnte.DurataH(mesi) / 24
                     .QsolCop(mesi) *= risultatiAnte.DurataH(mesi) / 24
                     .Qgn(mesi) *= risultatiAnte.DurataH(mesi) / 1000
-                End If
-
-                If risultatiAnte.DurataC(mesi) > 0 Then
+                ElseIf risultatiAnte.DurataC(mesi) > 0 Then
                     .QsolO(mesi) *= risultatiAnte.DurataC(mesi) / 24
                     .QsolA(mesi) *= risultatiAnte.DurataC(mesi) / 24
                     .QsolCop(mesi) *= risultatiAnte.DurataC(mesi) / 24
@@ -491,6 +487,9 @@ Public Class clCalcolo
 
                     With .Generatori(Numero_generatore)
                         Dim ImpPDC As Boolean = False
+                        WTDAH = 0
+                        WTDAQ = 0
+                        WTDAC = 0
 
                         For i_ As Integer = 0 To 11
 
@@ -525,12 +524,9 @@ Public Class clCalcolo
                                     Case clSostenibilita_Generatore.E_Tipo.PDC_Aria, clSostenibilita_Generatore.E_Tipo.PDC_Geotermia, clSostenibilita_Generatore.E_Tipo.PDC_Idrotermico
                                         WTDAH += risultatiSelezionati.DurataH(i_)
                                     Case clSostenibilita_Generatore.E_Tipo.PDC_Acqua
-                                        ' PDC_Acqua and instant boilers end with a zero heating
-                                        ' share, but their capacity was still added to PotenzaH,
-                                        ' so the shares of the other generators stay as computed.
-                                        .Qhnd(i_) = 0
+                                        ' PDC_Acqua and instant boilers keep the heating share
+                                        ' that matches the capacity they added to PotenzaH.
                                     Case clSostenibilita_Generatore.E_Tipo.Caldaia_Istantanea
-                                        .Qhnd(i_) = 0
                                 End Select
                             End If
 
@@ -557,7 +553,6 @@ Public Class clCalcolo
                                     Case clSostenibilita_Generatore.E_Tipo.PDC_Aria, clSostenibilita_Generatore.E_Tipo.PDC_Geotermia, clSostenibilita_Generatore.E_Tipo.PDC_Idrotermico, clSostenibilita_Generatore.E_Tipo.PDC_Acqua
 
                                     Case clSostenibilita_Generatore.E_Tipo.Caldaia_Istantanea
-                                        .Qwnd(i_) *= .RendimentoCaldaia
                                 End Select
 
                                 WTDAQ += risultatiSelezionati.DurataW(i_)
@@ -680,9 +675,8 @@ Public Class clCalcolo
                         ' gives 1000 × 0.1969 × 9.45 ≈ 1860.7.
                         .CO2Combustibile = .Consumo * .fattoreco2Combustibile * .PCI
 
-                        ' WTDAH, WTDAQ and WTDAC are declared outside the generator loop, so they
-                        ' hold the hours of every generator processed so far in this result set,
-                        ' not only this one's.
+                        ' WTDAH, WTDAQ and WTDAC are reset for each generator, so they hold only
+                        ' this generator's hours.
                         If (.ACS) Then
                             .EnergiaElettricaAux = (WTDAQ * (.Wpompe + .Waux)) / 1000
                         Else
@@ -852,11 +846,11 @@ Public Class clCalcolo
                             .qTerm = .qpdc - .wel
 
                             ' Required surface is qTerm over Qter/1000. With qTerm 3 and Qter 50,
-                            ' that is 3 / 0.05 = 60. The set's Snecessaria is replaced by each
-                            ' water-source generator in turn, while Sdisponibile is summed.
-                            risultatiSelezionati.Snecessaria = .qTerm / (.Qter / 1000)
+                            ' that is 3 / 0.05 = 60. The set's Snecessaria and Sdisponibile are
+                            ' both summed over the water-source generators.
+                            .Snecessaria = .qTerm / (.Qter / 1000)
 
-                            .Snecessaria = risultatiSelezionati.Snecessaria
+                            risultatiSelezionati.Snecessaria += .Snecessaria
 
                             risultatiSelezionati.Sdisponibile += .Sdisponibile
                         End If
