@@ -84,8 +84,9 @@ Imports System.Xml
             ' Attributes must be read before this call, because it moves the reader past the start
             ' tag. An empty "fan" element needs nothing more, and a non-empty one is closed on the
             ' next line.
+            Dim vuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("fan")
-            If reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
+            If Not vuoto AndAlso reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
         End If
 
     End Sub

@@ -82,8 +82,9 @@ Imports System.Xml
 
             ' The attributes are read first because this call leaves the start tag. A self-closing
             ' "pan" element is fully consumed here.
+            Dim vuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("pan")
-            If reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
+            If Not vuoto AndAlso reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
         End If
 
     End Sub

@@ -151,9 +151,10 @@ Public Class clRadiatore : Implements ICloneable, IXmlSerializable
 
             ' For an empty element `<rad .../>` this consumes the whole element. Otherwise the
             ' following end tag is read separately.
+            Dim vuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("rad")
 
-            If (reader.NodeType = XmlNodeType.EndElement) Then
+            If Not vuoto AndAlso (reader.NodeType = XmlNodeType.EndElement) Then
                 reader.ReadEndElement()
             End If
 
