@@ -80,8 +80,9 @@ Public Class clSplit : Implements ICloneable, IXmlSerializable
 
             ' Moves the reader past this element, whether it was written as an empty tag or with
             ' its own end tag.
+            Dim vuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("spl")
-            If reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
+            If Not vuoto AndAlso reader.NodeType = XmlNodeType.EndElement Then reader.ReadEndElement()
         End If
     End Sub
     Public Sub WriteXml(ByVal writer As XmlWriter) Implements IXmlSerializable.WriteXml
