@@ -23,6 +23,8 @@ Public Class ctrCalcolo
     ''' </summary>
     Dim potenzaH() As Single
     Dim potenzaC() As Single
+    Dim contaCOP As New Dictionary(Of String, Single)
+    Dim contaEER As New Dictionary(Of String, Single)
     Public folderTemp As String
 
     Public Sub New()
@@ -283,6 +285,8 @@ Public Class ctrCalcolo
         ' added with Dictionary.Add, so the maps are expected to be empty on entry; a duplicate
         ' key throws and On Error Resume Next skips it.
         calcolaGeneratori()
+        contaCOP.Clear()
+        contaEER.Clear()
         For Each locale As PDC.ProgettoPDC.clLocale In frmMAIN.ilProgetto.locali
             locale.pACS = pACS
             ' Each room is simulated twice. The first pass (unlimited power) fills the monthly
@@ -989,8 +993,7 @@ Public Class ctrCalcolo
                         s.gw_eli = 0
                     Else
                         If disp.sole = PDC.ProgettoPDC.clDispersione.E_TIPO_SOLE.Collegato_a_ombra OrElse disp.sole = PDC.ProgettoPDC.clDispersione.E_TIPO_SOLE.Collegato_a_oscuramento Then
-                            asolcostr *= Choose(disp.sole, 0.66, 0.33)
-                            s.gw_eli *= asolcostr
+                            s.gw_eli *= Choose(disp.sole, 0.66, 0.33)
                         End If
 
                     End If
@@ -1183,7 +1186,7 @@ Public Class ctrCalcolo
             End If
         Next
 
-        genera.Insert(0, puntaByCurriculum)
+        If puntaByCurriculum IsNot Nothing Then genera.Insert(0, puntaByCurriculum)
 
         If infinito Then
             locale.qhnd = New Single(11) {}
@@ -1192,7 +1195,7 @@ Public Class ctrCalcolo
             locale.mese = New Integer(0 To orario.output_t.Length - 1) {}
             locale.fihnd = New Single(0 To orario.output_t.Length - 1) {}
 
-            frmMAIN.ilProgetto.fihnd = New Single(0 To orario.output_t.Length - 1) {}
+            If MotoreOrarioT.Count = 0 Then frmMAIN.ilProgetto.fihnd = New Single(0 To orario.output_t.Length - 1) {}
             frmMAIN.ilProgetto.mese = New Integer(0 To orario.output_t.Length - 1) {}
             For ii As Integer = 0 To orario.output_t.Length - 1
                 If orario.output_t(ii).month = inizio_ciclo_annuale Then Continue For
@@ -1342,6 +1345,11 @@ Public Class ctrCalcolo
             Dim potenza_temporanea As New Dictionary(Of String, Single)
             Dim potenza_temporanea_c As New Dictionary(Of String, Single)
 
+            For Each g As PDC.ProgettoPDC.clWizardImpianti_Generatore In genera
+                If contaCOP.ContainsKey(g.GUID) Then g.COPmedio *= contaCOP(g.GUID)
+                If contaEER.ContainsKey(g.GUID) Then g.EERmedio *= contaEER(g.GUID)
+            Next
+
             For o = 0 To orario.output_t.Length - 1
                 If orario.output_t(o).month = inizio_ciclo_annuale Then Continue For
                 inizio_ciclo_annuale = -1
@@ -1351,8 +1359,6 @@ Public Class ctrCalcolo
 
                 If overH > 0 Then
                     numperiodoH += 1
-                    locale.qhnd(physeason) += overH / 1000
-                    frmMAIN.ilProgetto.qhnd(physeason) += overH / 1000
 
                     Dim containedgenerator As Boolean = False
 
@@ -1398,8 +1404,6 @@ Public Class ctrCalcolo
                 ElseIf overH < 0 Then
                     numperiodoC += 1
                     overH = Math.Abs(overH)
-                    locale.qcnd(physeason) += overH / 1000
-                    frmMAIN.ilProgetto.qcnd(physeason) += overH / 1000
 
                     Dim containedgenerator As Boolean = False
 
@@ -1437,7 +1441,7 @@ Public Class ctrCalcolo
                     Auu = locale.pACS * locale.S / StotACS
                     Auu /= 1000
                     Dim COP As Single = generatore.CalcolaCOP(orario.climate(o).tetae_air, 55)
-                    Dim potenzaAssorbita_kWh As Single = Auu / COP * generatore.PCI
+                    Dim potenzaAssorbita_kWh As Single = Auu / (COP * generatore.PCI)
 
                     generatore.Consumo += potenzaAssorbita_kWh
                     ' carica tariffa generatore (da tradurre in litri l/h)
@@ -1457,11 +1461,20 @@ Public Class ctrCalcolo
             ' Sum over counted hours, e.g. 35 over 10 gives 3.5. The heating count also includes
             ' DHW hours.
             For iGEN As Integer = 0 To genera.Count - 1
-                If genera(iGEN).COPmedio > 0 AndAlso potenza_temporanea.ContainsKey(genera(iGEN).GUID) Then
-                    genera(iGEN).COPmedio /= potenza_temporanea(genera(iGEN).GUID)
+                Dim gid As String = genera(iGEN).GUID
+                If potenza_temporanea.ContainsKey(gid) Then
+                    If Not contaCOP.ContainsKey(gid) Then contaCOP.Add(gid, 0)
+                    contaCOP(gid) += potenza_temporanea(gid)
                 End If
-                If genera(iGEN).EERmedio > 0 AndAlso potenza_temporanea_c.ContainsKey(genera(iGEN).GUID) Then
-                    genera(iGEN).EERmedio /= potenza_temporanea_c(genera(iGEN).GUID)
+                If potenza_temporanea_c.ContainsKey(gid) Then
+                    If Not contaEER.ContainsKey(gid) Then contaEER.Add(gid, 0)
+                    contaEER(gid) += potenza_temporanea_c(gid)
+                End If
+                If genera(iGEN).COPmedio > 0 AndAlso contaCOP.ContainsKey(gid) Then
+                    genera(iGEN).COPmedio /= contaCOP(gid)
+                End If
+                If genera(iGEN).EERmedio > 0 AndAlso contaEER.ContainsKey(gid) Then
+                    genera(iGEN).EERmedio /= contaEER(gid)
                 End If
             Next
 
@@ -1475,9 +1488,9 @@ Public Class ctrCalcolo
                 If numperiodoH > 0 Then locale.oreunderh += orario.StatisticheUnderOverHeating(st).hourUnderH / numperiodoH
             Next
 
-            ' This runs after every room's second pass and each time adds every generator's
-            ' running totals to the project sums.
-            CalcolaGeneratoriCarbonCompensation()
+            ' This runs after the last room's second pass and adds every generator's
+            ' running totals to the project sums once.
+            If MotoreOrarioT.Count = frmMAIN.ilProgetto.locali.Count Then CalcolaGeneratoriCarbonCompensation()
         End If
 
 
