@@ -120,8 +120,6 @@ Public Class ctrDatiEdificio
         haFocus = haFocus Or cmbDestinazioneUso.Focused
         haFocus = haFocus Or txtSup.Focused
         haFocus = haFocus Or txtVol.Focused
-        haFocus = haFocus Or txtSup.Enabled
-        haFocus = haFocus Or txtVol.Enabled
         haFocus = haFocus Or cmbSchermature.Focused
         haFocus = haFocus Or cmbLuci.Focused
         haFocus = haFocus Or cmbACS.Focused
