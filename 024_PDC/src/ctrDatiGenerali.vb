@@ -475,6 +475,7 @@ Public Class ctrDatiGenerali
         ' folder, so the default image is used.
         Dim path As String = IO.Path.Combine(ClGlobal.folderTemp, frmMAIN.ilProgetto.imgCopertina)
         Dim im As Image
+        Dim vecchia As Image = pctImmagine.Image
         If IO.File.Exists(path) Then
 
             im = Immagini.CaricaImmagine(path)
@@ -485,6 +486,7 @@ Public Class ctrDatiGenerali
         Else
             pctImmagine.Image = DirectCast(My.Resources.Resources.copertina, System.Drawing.Image)
         End If
+        If vecchia IsNot Nothing AndAlso vecchia IsNot pctImmagine.Image Then vecchia.Dispose()
     End Sub
 
     Private Sub eliminaCopertina()
