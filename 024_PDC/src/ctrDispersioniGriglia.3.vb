@@ -197,9 +197,11 @@ Partial Public Class ctrDispersioniGriglia : Inherits UserControl
                 Modificato = True
                 e.Handled = True
                 Dim textBoxRenderer As GridTextBoxCellRenderer = CType(foglio.CurrentCell.Renderer, GridTextBoxCellRenderer)
-                textBoxRenderer.ControlText += sepDec
-                textBoxRenderer.TextBox.SelectionStart = textBoxRenderer.TextBox.TextLength
-                textBoxRenderer.TextBox.SelectionLength = 1
+                Dim pos As Integer = textBoxRenderer.TextBox.SelectionStart
+                Dim lenSel As Integer = textBoxRenderer.TextBox.SelectionLength
+                textBoxRenderer.ControlText = textBoxRenderer.ControlText.Remove(pos, lenSel).Insert(pos, sepDec)
+                textBoxRenderer.TextBox.SelectionStart = pos + sepDec.Length
+                textBoxRenderer.TextBox.SelectionLength = 0
             End If
         End If
         Modificato = True
@@ -415,7 +417,8 @@ Partial Public Class ctrDispersioniGriglia : Inherits UserControl
             If foglio(riga, 4).Text = "Finestra" Then
                 If CanIndent(riga) Then
                     IndentaRiga(riga)
-                    foglio(riga, 7).Text = foglio(RigaIndentStrutturaMaster(riga), 7).Text
+                    Dim master As Integer = RigaIndentStrutturaMaster(riga)
+                    If master > 0 Then foglio(riga, 7).Text = foglio(master, 7).Text
                 End If
                 foglio(riga, 14).Text = "-"
             End If
