@@ -186,7 +186,7 @@ Partial Public Class ctrDispersioniGriglia
 
         If foglio.Selections.Ranges.Count > 0 Then
             Da = foglio.Selections.Ranges(0).Top
-            A = foglio.Selections.Ranges(0).Top
+            A = foglio.Selections.Ranges(0).Bottom
         Else
             Da = foglio.CurrentCell.RowIndex
             A = foglio.CurrentCell.RowIndex
