@@ -90,13 +90,13 @@ Partial Class ctrDispersioniGriglia
                         For i = 1 To r - CurrentRow
                             CurrentRow += 1
                             For c = 1 To foglio.ColCount
-                                foglio(CurrentRow + z, c).Text = foglio(CurrentRow, c).Text
-                                foglio(CurrentRow + z, c).CellType = foglio(CurrentRow, c).CellType
-                                foglio(CurrentRow + z, c).TextMargins = foglio(CurrentRow, c).TextMargins
-                                foglio(CurrentRow + z, c).ChoiceList = foglio(CurrentRow, c).ChoiceList
-                                foglio(CurrentRow + z, c).AutoCompleteInEditMode = Syncfusion.Windows.Forms.Grid.GridComboSelectionOptions.Both
-                                foglio(CurrentRow + z, c).DropDownStyle = Syncfusion.Windows.Forms.Grid.GridDropDownStyle.Exclusive
-                                foglio(CurrentRow + z, c).ShowButtons = Syncfusion.Windows.Forms.Grid.GridShowButtons.Hide
+                                foglio(CurrentRow, c).Text = foglio(CurrentRow + z, c).Text
+                                foglio(CurrentRow, c).CellType = foglio(CurrentRow + z, c).CellType
+                                foglio(CurrentRow, c).TextMargins = foglio(CurrentRow + z, c).TextMargins
+                                foglio(CurrentRow, c).ChoiceList = foglio(CurrentRow + z, c).ChoiceList
+                                foglio(CurrentRow, c).AutoCompleteInEditMode = Syncfusion.Windows.Forms.Grid.GridComboSelectionOptions.Both
+                                foglio(CurrentRow, c).DropDownStyle = Syncfusion.Windows.Forms.Grid.GridDropDownStyle.Exclusive
+                                foglio(CurrentRow, c).ShowButtons = Syncfusion.Windows.Forms.Grid.GridShowButtons.Hide
                             Next
                         Next
                     End If
@@ -164,7 +164,11 @@ Partial Class ctrDispersioniGriglia
             If TypeOf sl Is Syncfusion.Windows.Forms.Grid.GridSelectionStateCommand Then
                 foglio.CommandStack.UndoStack.Pop()
             End If
-            btntoolbar_Undo.Tooltip = foglio.CommandStack.UndoStack.Peek.ToString
+            If foglio.CommandStack.UndoStack.Count = 0 Then
+                btntoolbar_Undo.Tooltip = "Nessuna operazione da annullare"
+            Else
+                btntoolbar_Undo.Tooltip = foglio.CommandStack.UndoStack.Peek.ToString
+            End If
         End If
 
         If foglio.CommandStack.RedoStack.Count = 0 Then
@@ -546,10 +550,11 @@ Partial Class ctrDispersioniGriglia
         Dim f As New frmImportaDispersioniExcel
 
         f.folderXLS = folder
-        If f.ShowDialog <> DialogResult.None Then
+        If f.ShowDialog <> DialogResult.Cancel Then
             pLastCartella = f.folderXLS
             New_Load()
             Me.Refresh()
         End If
+        f.Dispose()
     End Sub
 End Class
