@@ -48,7 +48,7 @@ Partial Public Class ctrDispersioniGriglia
 #Region "Strutture a D&D"
     Private Sub btnScaricaModello_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScaricaModello.Click
 
-        ' Any error in this handler is swallowed, so a cancelled or failed save never reaches the
+        ' Errors in this handler do not propagate, so a cancelled or failed save never reaches the
         ' caller.
         On Error Resume Next
         ' Investigo se al corrente c'è già una cartella e un file che è stato usato
@@ -71,8 +71,12 @@ Partial Public Class ctrDispersioniGriglia
 
 
         ' GetDirectoryName drops the last path segment. A file path such as C:\Dati\casa.pdc
-        ' yields C:\Dati, and a folder path such as C:\Dati\Progetti also yields C:\Dati.
-        sfd.InitialDirectory = System.IO.Path.GetDirectoryName(nome)
+        ' yields C:\Dati, so a folder path such as C:\Dati\Progetti is used as it is.
+        If System.IO.Directory.Exists(nome) Then
+            sfd.InitialDirectory = nome
+        Else
+            sfd.InitialDirectory = System.IO.Path.GetDirectoryName(nome)
+        End If
         sfd.FileName = "esempio_compilazione.xlsx"
 
         If sfd.ShowDialog(Me) = DialogResult.OK Then
@@ -83,7 +87,12 @@ Partial Public Class ctrDispersioniGriglia
             If File.Exists(scorta) Then
 
                 ' The True argument overwrites an existing file at the chosen path.
+                Err.Clear()
                 System.IO.File.Copy(scorta, sfd.FileName, True)
+                If Err.Number <> 0 Then
+                    MessageBox.Show(Me, Err.Description, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
+                End If
                 ' Remembered so that the next save starts from this folder when no file is
                 ' current.
                 pLastCartella = System.IO.Path.GetDirectoryName(sfd.FileName)
