@@ -189,6 +189,7 @@ Public Class ctrFanCoilGriglia
 
 
         listaLocali = New System.Collections.Specialized.StringCollection()
+        listaIDLocali = New Dictionary(Of String, Integer)
         singoloLocale = (_guidlocale <> "")
         guidsingololocale = _guidlocale
 
@@ -251,9 +252,15 @@ Public Class ctrFanCoilGriglia
 
         For i = 1 To foglio.RowCount
             If foglio(i, ECOL.NOME).Text <> "" Then
-                ' The row's room is found by index, not by the LOCALE text.
-                ii = foglio(i, ECOL.GUIDLOCALE).Text
+                ' The row's room is found by index, and by the LOCALE text only when no index is stored.
+                ii = -1
+                If IsNumeric(foglio(i, ECOL.GUIDLOCALE).Text) Then
+                    ii = foglio(i, ECOL.GUIDLOCALE).Text
+                Else
+                    ii = listaIDLocali(foglio(i, ECOL.LOCALE).Text)
+                End If
 
+                Lo = Nothing
                 Lo = frmMAIN.ilProgetto.locali(ii)
                 Dim pdrs As New clFanCoil
                 pdrs.nome = foglio(i, ECOL.NOME).Text
