@@ -483,8 +483,10 @@ Public Class ctrFoto_Collezione
 
             If File.Exists(fl) Then
 
-                If File.Exists(f) Then File.Delete(f)
-                File.Copy(fl, f)
+                If Not String.Equals(IO.Path.GetFullPath(fl), IO.Path.GetFullPath(f), StringComparison.OrdinalIgnoreCase) Then
+                    If File.Exists(f) Then File.Delete(f)
+                    File.Copy(fl, f)
+                End If
 
                 If primoFileCopiato = "" Then primoFileCopiato = f
 
@@ -653,6 +655,20 @@ Public Class ctrFoto_Collezione
         AdvTreeCapitoli.Tag = "A"
         AdvTreeCapitoli.SelectedNode = n
         AdvTreeCapitoli.Tag = ""
+
+    End Sub
+
+    Private Sub advtreecapitoli_DragLeave(sender As Object, e As EventArgs) Handles AdvTreeCapitoli.DragLeave
+        On Error Resume Next
+
+        ' The selection goes back to the section that capitolo and paragrafo point at.
+        Dim nome As String = If(paragrafo Is Nothing, capitolo.GUID, paragrafo.GUID)
+        Dim trovati = AdvTreeCapitoli.Nodes.Find(nome, True)
+        If trovati.Length > 0 Then
+            AdvTreeCapitoli.Tag = "A"
+            AdvTreeCapitoli.SelectedNode = trovati(0)
+            AdvTreeCapitoli.Tag = ""
+        End If
 
     End Sub
 
@@ -919,7 +935,7 @@ Public Class ctrFoto_Collezione
 
                 nuovoUrl = IO.Path.Combine(pth, IO.Path.GetFileNameWithoutExtension(sorgente.Fotografie(i).URL) & "_copia" & IO.Path.GetExtension(sorgente.Fotografie(i).URL))
 
-                File.Copy(pth1, nuovoUrl)
+                File.Copy(pth1, nuovoUrl, True)
                 foto.URL = IO.Path.GetFileName(nuovoUrl)
                 foto.Nome = IO.Path.GetFileName(nuovoUrl)
 
