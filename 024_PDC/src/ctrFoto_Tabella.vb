@@ -72,6 +72,7 @@ Public Class ctrFoto_Tabella
       Dim ctrRiga = TryCast(Controls.Item(x), ctrFoto_Riga)
       If Not ctrRiga Is Nothing Then
         Controls.RemoveAt(x)
+        ctrRiga.Dispose()
       End If
     Next
   End Sub
@@ -81,6 +82,7 @@ Public Class ctrFoto_Tabella
     On Error Resume Next
     listaRighe = New List(Of ctrFoto_Riga)()
     pulisciControlli()
+    lblHead2.Visible = True
     Select Case quale
       Case E_GREEN_FOTO_TABELLA.VINCOLI
         lblTitolo.Text = "TABELLA  1 - AREE SENSIBILI E/O VINCOLATE"
@@ -202,7 +204,7 @@ Public Class ctrFoto_Tabella
         lblHead2.Text = ""
         lblHead3.Text = "NO"
         lblHead4.Text = "Motivazione" & vbNewLine & "Descrizione in modo approfondito delle motivazioni per le quali la misura non produce danni significativi all’obiettivo ambientale o produce miglioramenti sullo stato ambientale del contesto interessato"
-        ' This table has no SI column, so its header is hidden. It is not made visible again when
+        ' This table has no SI column, so its header is hidden. It is made visible again when
         ' another table is loaded later.
         lblHead2.Visible = False
         lblNote.Visible = False
