@@ -197,6 +197,8 @@ Public Class ctrLocali
         Me.btnTabPDC4.Visible = False
         Me.btnTabPDC5.Visible = False
         Me.btnTabPDC6.Visible = False
+        Me.btnTabPDC7.Visible = False
+        Me.btnTabPDC8.Visible = False
 
         Dim altezza As Integer
 
@@ -297,7 +299,7 @@ Public Class ctrLocali
 
         Me.foglio.EndUpdate()
 
-        If idSel = -1 Then
+        If idSel = -1 Or idSel >= frmMAIN.ilProgetto.locali.Count Then
             idSel = 0
         End If
 
