@@ -242,7 +242,7 @@ Public Class ctrMotoreOrario_TabellaRisOrari
 
         Dim listaSettimane As New List(Of String)
         'Step1: aggiunge le righe visibili
-        gridCalcolo.RowCount = righeFinali - righeIniziali
+        gridCalcolo.RowCount = righeFinali - righeIniziali + 1
 
         'metto il bordo iniziale a tutti anzichè lavorare con delle celle
         Me.gridCalcolo(0, E_COL_CALCOLO.Passo).Borders.Left = border
@@ -250,9 +250,9 @@ Public Class ctrMotoreOrario_TabellaRisOrari
         'Step2: aggiunge bordi e popola di valori
         Dim valori(gridCalcolo.RowCount - 1, gridCalcolo.ColCount - 1) As Object
 
-        ' Indices righeIniziali to righeFinali - 1 are shown, so their count equals RowCount and
+        ' Indices righeIniziali to righeFinali are shown, so their count equals RowCount and
         ' riga runs from 1 to RowCount alongside i.
-        For i = righeIniziali To righeFinali - 1
+        For i = righeIniziali To righeFinali
 
             ' A thin top border marks the first hour of each day.
             If MotoreOrario.climate(i).hour = 1 Then Me.gridCalcolo.RowStyles(riga).Borders.Top = border
@@ -421,20 +421,24 @@ Public Class ctrMotoreOrario_TabellaRisOrari
                     Dim stampa As New EN_ISO_DIS_52016_Stampa
 
                     Dim frmStato As New frmStatus
-                    frmStato.Prepara(3, "Esportazione")
-                    frmStato.Show()
-                    Application.DoEvents()
-                    ' Exports the results held by ctrCalcolo.MotoreOrarioT2, not this control's
-                    ' MotoreOrario.
-                    stampa.EsportazioneXLS(s.FileName, frmStato, Nothing, ctrCalcolo.MotoreOrarioT2)
+                    Try
+                        frmStato.Prepara(3, "Esportazione")
+                        frmStato.Show()
+                        Application.DoEvents()
+                        ' Exports the results held by ctrCalcolo.MotoreOrarioT2, not this control's
+                        ' MotoreOrario.
+                        stampa.EsportazioneXLS(s.FileName, frmStato, Nothing, ctrCalcolo.MotoreOrarioT2)
 
-                    ' Offers to open the file only if the export actually produced it.
-                    If System.IO.File.Exists(s.FileName) = True Then
-                        If MsgBox("Vuoi aprire il file appena esportato?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
-                            System.Diagnostics.Process.Start(s.FileName)
+                        ' Offers to open the file only if the export actually produced it.
+                        If System.IO.File.Exists(s.FileName) = True Then
+                            If MsgBox("Vuoi aprire il file appena esportato?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.Yes Then
+                                System.Diagnostics.Process.Start(s.FileName)
+                            End If
                         End If
-                    End If
-                    frmStato.Close()
+                    Finally
+                        frmStato.Close()
+                        frmStato.Dispose()
+                    End Try
                 End If
 
             End Using
