@@ -166,6 +166,7 @@ Public Class ctrPannelliGriglia
         Next
 
         listaLocali = New Specialized.StringCollection
+        listaIDLocali.Clear()
         singoloLocale = (_guidlocale <> "")
         guidsingololocale = _guidlocale
         For Each le As ProgettoPDC.clLocale In frmMAIN.ilProgetto.locali
@@ -224,7 +225,7 @@ Public Class ctrPannelliGriglia
 
         Dim k As Integer
         For i As Integer = 1 To foglio.RowCount
-            If foglio(i, ECOL.NOME).Text <> "" Then
+            If foglio(i, ECOL.NOME).Text <> "" AndAlso IsNumeric(foglio(i, ECOL.GUIDLOCALE).Text) Then
                 k = foglio(i, ECOL.GUIDLOCALE).Text
                 Dim loc As ProgettoPDC.clLocale = frmMAIN.ilProgetto.locali(k)
 
