@@ -28,6 +28,13 @@ Public Class ctrProgetto
             Return Me.btnPulsante
         End Get
         Set(value As DevComponents.DotNetBar.ButtonX)
+            ' The new button takes the old one's place, so it shows and raises ClickProgetto.
+            Dim contenitore As Control = btnPulsante.Parent
+            If contenitore IsNot Nothing AndAlso value IsNot Nothing AndAlso value IsNot btnPulsante Then
+                contenitore.Controls.Add(value)
+                contenitore.Controls.SetChildIndex(value, contenitore.Controls.GetChildIndex(btnPulsante))
+                contenitore.Controls.Remove(btnPulsante)
+            End If
             btnPulsante = value
         End Set
     End Property
