@@ -360,6 +360,7 @@ Public Class ctrRadiatoriGriglia
         For row As Integer = 1 To foglio.RowCount
             If foglio.Item(row, 2).Text <> "" AndAlso foglio.Item(row, 3).Text <> "" AndAlso foglio.Item(row, 4).Text <> "" Then
 
+                If Not IsNumeric(foglio.Item(row, ECOL.GUIDLOCALE).Text) Then Continue For
                 Dim idxlocale As Integer = foglio.Item(row, ECOL.GUIDLOCALE).Text
                 Dim Locale As ProgettoPDC.clLocale = frmMAIN.ilProgetto.locali(idxlocale)
 
