@@ -121,6 +121,8 @@ Public Class ctrRisultati_15459
             ' room above zero.
             If valoreMax <= 0 Then
                 chartVan2.ChartAreas(0).AxisY.Maximum = 5000
+            Else
+                chartVan2.ChartAreas(0).AxisY.Maximum = Double.NaN
             End If
 
             chartVan2.Series.Add(serie)
@@ -212,60 +214,65 @@ Public Class ctrRisultati_15459
 
         Dim Chart1 As New System.Windows.Forms.DataVisualization.Charting.Chart
         Dim Chart2 As New System.Windows.Forms.DataVisualization.Charting.Chart
+        Try
 
-        ' These charts are never shown, so they are created explicitly before being sized and
-        ' rendered with SaveImage.
-        Chart1.CreateControl()
-        Chart2.CreateControl()
+            ' These charts are never shown, so they are created explicitly before being sized and
+            ' rendered with SaveImage.
+            Chart1.CreateControl()
+            Chart2.CreateControl()
 
-        Chart1.Size = New Size(600, 300)
-        Chart2.Size = New Size(600, 300)
+            Chart1.Size = New Size(600, 300)
+            Chart2.Size = New Size(600, 300)
 
-        Dim ChartArea1 As New System.Windows.Forms.DataVisualization.Charting.ChartArea
-        '
-        ChartArea1.AxisX.LabelStyle.Enabled = False
-        ChartArea1.Name = "ChartArea1"
-        Chart1.ChartAreas.Add(ChartArea1)
-        '
-        Dim ChartArea2 As New System.Windows.Forms.DataVisualization.Charting.ChartArea
-        '
-        ChartArea2.AxisX.LabelStyle.Enabled = False
-        ChartArea2.Name = "ChartArea2"
-        Chart2.ChartAreas.Add(ChartArea2)
-        '
-        Assi1(Chart1)
-        Assi2(Chart1)
-        '
-        Assi1(Chart2)
-        Assi2(Chart2)
-
-        For Each genx As PDC.ProgettoPDC.clWizardImpianti_Generatore In frmMAIN.ilProgetto.generatori
-
-            ' The generator GUID in the file name keeps each generator's results and images apart
-            ' in folderTemp.
-            Dim xmlRis As String = Path.Combine(tl.Archivi.ClGlobal.folderTemp, "15459" & genx.GUID & ".xml")
+            Dim ChartArea1 As New System.Windows.Forms.DataVisualization.Charting.ChartArea
             '
-            Dim val As tl.Archivi.Certificazione.ValutazioneEconomica = Calcola(genx.CostoIntervento)
-            val.Salva(xmlRis)
+            ChartArea1.AxisX.LabelStyle.Enabled = False
+            ChartArea1.Name = "ChartArea1"
+            Chart1.ChartAreas.Add(ChartArea1)
             '
-            generaGrafici(val, Chart1, Chart2)
+            Dim ChartArea2 As New System.Windows.Forms.DataVisualization.Charting.ChartArea
+            '
+            ChartArea2.AxisX.LabelStyle.Enabled = False
+            ChartArea2.Name = "ChartArea2"
+            Chart2.ChartAreas.Add(ChartArea2)
+            '
+            Assi1(Chart1)
+            Assi2(Chart1)
+            '
+            Assi1(Chart2)
+            Assi2(Chart2)
 
-            Dim filePng As String = Path.Combine(tl.Archivi.ClGlobal.folderTemp, "grafico-" & genx.GUID & ".png")
-            '
-            If File.Exists(filePng) Then
-                File.Delete(filePng)
-            End If
-            '
-            Chart1.SaveImage(filePng, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png)
+            For Each genx As PDC.ProgettoPDC.clWizardImpianti_Generatore In frmMAIN.ilProgetto.generatori
 
-            filePng = Path.Combine(tl.Archivi.ClGlobal.folderTemp, "grafico2-" & genx.GUID & ".png")
-            '
-            If File.Exists(filePng) Then
-                File.Delete(filePng)
-            End If
-            '
-            Chart2.SaveImage(filePng, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png)
-        Next
+                ' The generator GUID in the file name keeps each generator's results and images apart
+                ' in folderTemp.
+                Dim xmlRis As String = Path.Combine(tl.Archivi.ClGlobal.folderTemp, "15459" & genx.GUID & ".xml")
+                '
+                Dim val As tl.Archivi.Certificazione.ValutazioneEconomica = Calcola(genx.CostoIntervento)
+                val.Salva(xmlRis)
+                '
+                generaGrafici(val, Chart1, Chart2)
+
+                Dim filePng As String = Path.Combine(tl.Archivi.ClGlobal.folderTemp, "grafico-" & genx.GUID & ".png")
+                '
+                If File.Exists(filePng) Then
+                    File.Delete(filePng)
+                End If
+                '
+                Chart1.SaveImage(filePng, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png)
+
+                filePng = Path.Combine(tl.Archivi.ClGlobal.folderTemp, "grafico2-" & genx.GUID & ".png")
+                '
+                If File.Exists(filePng) Then
+                    File.Delete(filePng)
+                End If
+                '
+                Chart2.SaveImage(filePng, System.Windows.Forms.DataVisualization.Charting.ChartImageFormat.Png)
+            Next
+        Finally
+            Chart1.Dispose()
+            Chart2.Dispose()
+        End Try
     End Sub
 
 
