@@ -18,6 +18,10 @@ Public Class ctrRisultati_Gaia
             lblCTermKO.Visible = BoolCTermKO
             lblCok.Visible = False
         Else
+            lblPDCKO.Visible = False
+            lblTermKO.Visible = False
+            lblCPDCko.Visible = False
+            lblCTermKO.Visible = False
             lblOK.Visible = True
             lblCok.Visible = True
         End If
