@@ -72,14 +72,17 @@ Public Class ctrRisultati_PDC
         'potenza assorbita (HP)
         If (gen.ServeC = True And gen.ServeH = False And gen.ServeW = False) Then
             ' Absorbed power is capacity divided by efficiency, e.g. 10 kW / 3.2 = 3.13 kW. With a
-            ' zero or negative ratio the division is skipped and the old value stays ("0" after
-            ' initForm).
+            ' zero or negative ratio the division is skipped and "0" is shown.
             If gen.EERsingolo > 0 Then
                 CtrRisultati_IndicatorePotAss.Valore = (gen.PotenzaFreddo / gen.EERsingolo).ToString("N2")
+            Else
+                CtrRisultati_IndicatorePotAss.Valore = "0"
             End If
         Else
             If gen.COPsingolo > 0 Then
                 CtrRisultati_IndicatorePotAss.Valore = (gen.Potenza / gen.COPsingolo).ToString("N2")
+            Else
+                CtrRisultati_IndicatorePotAss.Valore = "0"
             End If
         End If
         CtrRisultati_Servizi1.hoInverno = gen.ServeH
@@ -154,8 +157,8 @@ Public Class ctrRisultati_PDC
 
     ''' <summary>
     ''' Only the bare file name goes on the generator, so the copy in folderTemp must exist under
-    ''' that name. If a file with that name is already there, File.Copy throws, the old file is
-    ''' kept, and the name is still stored.
+    ''' that name. If another file with that name is already there, it is kept and the copy
+    ''' gets a numbered name, which is the one stored.
     ''' </summary>
     Private Sub ChiediImmagine()
         On Error Resume Next
@@ -164,10 +167,17 @@ Public Class ctrRisultati_PDC
             If IO.File.Exists(fileImmagine) Then
                 pctEtichettaEnergetica.Image = TERMOLOG.Strumenti.Immagini.CaricaImmagine(fileImmagine)
                 Dim fileDest As String
-                fileDest = IO.Path.Combine(ClGlobal.folderTemp, IO.Path.GetFileName(fileImmagine))
-                IO.File.Copy(fileImmagine, fileDest)
+                Dim nomeFile As String = IO.Path.GetFileName(fileImmagine)
+                fileDest = IO.Path.Combine(ClGlobal.folderTemp, nomeFile)
+                Dim n As Integer = 1
+                Do While IO.File.Exists(fileDest) AndAlso Not String.Equals(fileDest, fileImmagine, StringComparison.OrdinalIgnoreCase)
+                    nomeFile = IO.Path.GetFileNameWithoutExtension(fileImmagine) & "_" & n.ToString() & IO.Path.GetExtension(fileImmagine)
+                    fileDest = IO.Path.Combine(ClGlobal.folderTemp, nomeFile)
+                    n += 1
+                Loop
+                If Not IO.File.Exists(fileDest) Then IO.File.Copy(fileImmagine, fileDest)
                 pctEtichettaEnergetica.Tag = fileImmagine
-                generatoreCorrente.immagine = IO.Path.GetFileName(fileImmagine)
+                generatoreCorrente.immagine = nomeFile
             End If
         End If
     End Sub
