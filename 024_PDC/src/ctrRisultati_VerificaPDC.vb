@@ -29,6 +29,7 @@ Public Class ctrRisultati_VerificaPDC
     ' Without hourly data the control is left as it was.
     If frmMAIN.ilProgetto.fihnd Is Nothing Then Exit Sub
 
+    cmbLocale.BeginUpdate()
     cmbLocale.Items.Clear()
     cmbLocale.Items.AddRange(frmMAIN.ilProgetto.locali.ToArray)
     cmbLocale.DisplayMember = "nome"
@@ -357,10 +358,12 @@ Public Class ctrRisultati_VerificaPDC
     ' A zero range would give a zero grid interval. Exiting here leaves the chart empty, since
     ' series and annotations were already cleared.
     If maxFH = 0 And minFH = 0 Then
+      Me.UseWaitCursor = False
       Exit Sub
     End If
 
     If Single.IsInfinity(maxFH) Or Single.IsInfinity(minFH) Then
+      Me.UseWaitCursor = False
       Exit Sub
     End If
 
