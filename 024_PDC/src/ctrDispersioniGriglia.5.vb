@@ -454,7 +454,7 @@ Partial Class ctrDispersioniGriglia
 
             foglio(riga, 30).CellValue = o.Item3.Split("|")(0)
             foglio(riga, 29).CellValue = o.Item3.Split("|")(3)
-            foglio(riga, 31).Text = (o.Item3.Split("|")(4)) = "1"
+            foglio(riga, 31).Text = CStr(IIf(o.Item3.Split("|")(4) = "1", "1", "0"))
             foglio(riga, pColonne.chiaveElemento).Tag = E_RIGA.Elemento
             ' Outside boundaries lock column 6. Other boundaries set column 7 to "-" and leave
             ' column 6 editable.

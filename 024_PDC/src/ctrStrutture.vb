@@ -69,25 +69,30 @@ Public Class ctrStrutture
     ''' <summary>
     ''' Deletes the archive record behind a grid row from the current relation database, in the
     ''' window or opaque collection according to SoloFinestre. Rows with iddb 0 or less were never
-    ''' stored and are skipped. If reading iddb fails, selI stays 0 and nothing is deleted.
+    ''' stored and are skipped. If reading iddb fails, selI stays 0 and nothing is deleted. A record
+    ''' that another row (a duplicate) still uses is kept. Returns False when the deletion fails.
     ''' </summary>
-    Private Sub eliminaDaDb(ByVal riga As Integer)
+    Private Function eliminaDaDb(ByVal riga As Integer) As Boolean
 
         On Error Resume Next
 
-        If riga <= 0 Then Exit Sub
+        If riga <= 0 Then Return True
 
         Dim selI As Integer
         Dim db As String = Strumenti.Programma.Nome_dbRelazioneCorrente(Archivi.ClGlobal.folderTemp)
 
         selI = foglio(riga, ECOL.iddb).CellValue
 
-        If selI <= 0 Then Exit Sub
+        If selI <= 0 Then Return True
 
-        If SoloFinestre Then Archivi.Elementi.clCollezioneFinestre.Elimina(db, selI, Nothing)
-        If Not SoloFinestre Then Archivi.Elementi.clCollezioneOpache.Elimina(db, selI, Nothing)
+        For r As Integer = 1 To foglio.RowCount
+            If r <> riga AndAlso foglio(r, ECOL.iddb).Text = selI.ToString Then Return True
+        Next
 
-    End Sub
+        If SoloFinestre Then Return Archivi.Elementi.clCollezioneFinestre.Elimina(db, selI, Nothing)
+        Return Archivi.Elementi.clCollezioneOpache.Elimina(db, selI, Nothing)
+
+    End Function
 
 #Region "Eventi Grid"
 
@@ -497,7 +502,10 @@ Public Class ctrStrutture
                 'assegno il codice della prima struttura disponibile
                 For i As Integer = 1 To 100
                     s = foglio(k, ECOL.tipo).Text & " " & i.ToString
-                    If Not elencoCodici.Contains(s.ToLower) Then Exit For
+                    If Not elencoCodici.Contains(s.ToLower) Then
+                        foglio(k, ECOL.codice).Text = s
+                        Exit For
+                    End If
                 Next
             End If
             If s <> "" Then elencoCodici.Add(s.ToLower)
@@ -915,7 +923,7 @@ Public Class ctrStrutture
     End Function
 
     ''' <summary>
-    ''' Fills from the first row whose tipo is empty and skips any item whose GUID is already in the
+    ''' Appends after the last row with a tipo and skips any item whose GUID is already in the
     ''' grid. Item3 is split on "|" into GUID, code, direction, iddb and precalcolata. Item1 is
     ''' tipo, Item2 name, Item4 S, Item5 L, Item6 H and Item7 U.
     ''' </summary>
@@ -924,16 +932,18 @@ Public Class ctrStrutture
         'copio gli elementi selezionati provenienteti dal controllo con la tabella della relazione
         On Error Resume Next
 
-        Dim row As Integer = 1
+        Dim row As Integer = 0
 
         foglio.BeginUpdate()
 
-        For rowGriglia As Integer = 1 To foglio.RowCount
-            If foglio(rowGriglia, ECOL.tipo).Text = "" Then
+        For rowGriglia As Integer = foglio.RowCount To 1 Step -1
+            If foglio(rowGriglia, ECOL.tipo).Text <> "" Then
                 row = rowGriglia
                 Exit For
             End If
         Next
+
+        row += 1
 
         'Cerco se l'elemento è già presente in Progetto 
         Dim elencoCodici As New List(Of String)
@@ -963,7 +973,7 @@ Public Class ctrStrutture
             foglio(row, ECOL.U).Text = CStr(Line.Item7)
             foglio(row, ECOL.S).Text = CStr(Line.Item4)
             foglio(row, ECOL.iddb).Text = CStr(Line.Item3.Split("|")(3))
-            foglio(row, ECOL.precalcolata).Text = CStr(Line.Item3.Split("|")(4) = "1")
+            foglio(row, ECOL.precalcolata).Text = CStr(IIf(Line.Item3.Split("|")(4) = "1", "1", "0"))
             foglio(row, ECOL.isolante).Text = CStr(0)
             foglio(row, ECOL.posisolante).Text = "-"
             foglio(row, ECOL.oldisolante).Text = CStr(0)
@@ -1153,7 +1163,10 @@ Public Class ctrStrutture
                     ' The archive record goes first because eliminaDaDb reads iddb from the row
                     ' that RemoveRange is about to remove. The record is deleted at once, not when
                     ' Registra runs.
-                    eliminaDaDb(da)
+                    If Not eliminaDaDb(da) Then
+                        MsgBox("Non riesco a eliminare la struttura dall'archivio", MsgBoxStyle.Exclamation, "BRALEREX")
+                        Exit Sub
+                    End If
                     ' RemoveRange takes the first and last row, both included.
                     foglio.Rows.RemoveRange(da, a)
                 End If
@@ -1164,7 +1177,6 @@ Public Class ctrStrutture
             Case sender Is btnHoverDuplica
                 'duplica la riga
                 foglio.Rows.InsertRange(currentRow + 1, 1)
-                foglio(currentRow + 1, ECOL.GUID).Text = Guid.NewGuid.ToString
                 BordoSinistroGriglia()
 
                 For j As Integer = 1 To foglio.ColCount
@@ -1176,6 +1188,7 @@ Public Class ctrStrutture
                     foglio(currentRow + 1, j).DropDownStyle = GridDropDownStyle.Editable
                     foglio(currentRow + 1, j).ShowButtons = GridShowButtons.Show
                 Next
+                foglio(currentRow + 1, ECOL.GUID).Text = Guid.NewGuid.ToString
                 ' The copy has its source's name, so it gets " (1)" or the next free suffix.
                 RimuoviDoppioni()
 
