@@ -8,6 +8,7 @@ Public Class ctrStruttureNew
 
 
     Public fatto As Boolean
+    Private registraFallita As Boolean
     Friend WithEvents CtrStrutture1 As ctrStrutture
     Friend WithEvents CtrStrutture2 As ctrStrutture
 
@@ -49,8 +50,8 @@ Public Class ctrStruttureNew
     End Sub
 
     ''' <summary>
-    ''' Errors are ignored line by line, so a failed connection or structure lookup does not stop
-    ''' the loop or the closing of the connection.
+    ''' Errors are ignored line by line; a failed connection stops the save and the caller is told
+    ''' through registraFallita, and a structure that cannot be read is skipped.
     ''' </summary>
     Sub Registra()
         On Error Resume Next
@@ -63,12 +64,18 @@ Public Class ctrStruttureNew
         Dim Conn As New SqlCeConnection
 
 
+        registraFallita = False
+
         CtrStrutture1.Registra()
         CtrStrutture2.Registra()
 
         DbPDC = Programma.Nome_dbRelazioneCorrente(ClGlobal.folderTemp)
 
-        clHelperDBSqlCE.ApriConnessione(Conn, DbPDC, False)
+        If Not clHelperDBSqlCE.ApriConnessione(Conn, DbPDC, False) Then
+            registraFallita = True
+            clHelperDBSqlCE.ChiudiDB(Conn)
+            Exit Sub
+        End If
 
         '3) scorro tutte le strutture opache..
         For Each myStruttura In frmMAIN.ilProgetto.strutture
@@ -87,6 +94,8 @@ Public Class ctrStruttureNew
             If myStruttura.iddb > 0 Then
                 myOpaca = New Elementi.Opaca
                 myOpaca.RetrieveFromId("", myStruttura.iddb, False, Conn)
+                ' A structure that was not read (Id 0 or no layers) is not rewritten.
+                If myOpaca.Id = 0 OrElse myOpaca.Materiali.Count = 0 Then Continue For
 
 
                 If myStruttura.haIntervento Then
@@ -238,6 +247,9 @@ Public Class ctrStruttureNew
     Private Sub btnAvanti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIndietro.Click, btnAvanti.Click
 
         Call Registra()
+        If registraFallita Then
+            Exit Sub
+        End If
 
         Select Case True
 
@@ -305,6 +317,8 @@ Public Class ctrStruttureNew
             CtrStrutture2.CopiaStruttureFinestre(form.CtrStrutture_Wizard1.listaFinestre)
         End If
 
+        form.Dispose()
+
     End Sub
     Private Sub ButtonX10_Click(sender As Object, e As EventArgs) Handles ButtonX10.Click
         ButtonX1_Click(Nothing, EventArgs.Empty)
@@ -329,6 +343,7 @@ Public Class ctrStruttureNew
             CtrStrutture2.CopiaStruttureFinestre(form.CtrStrutture_Wizard1.listaFinestre)
         End If
 
+        form.Dispose()
 
     End Sub
 
