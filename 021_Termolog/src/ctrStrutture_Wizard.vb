@@ -339,7 +339,7 @@ Public Class ctrStrutture_Wizard
 
         On Error Resume Next
 
-        If Cassonetto IsNot Nothing Then Exit Sub
+        If Cassonetto IsNot Nothing AndAlso Cassonetto.U = If(isolato, 1, 6) Then Exit Sub
 
         Dim u As Double = IIf(isolato, 1, 6)
 

@@ -21,6 +21,7 @@ Public Class ctrStrutture_Wizard
     Dim MaterialeCappotto As Materiale = Nothing
     Dim Cassonetto As Precalcolata = Nothing
     Dim Vetro As Opaca = Nothing
+    Dim VetroTipo As Finestra.E_TIPO_VETRO
 
     ''' <summary>
     ''' Each limit stays 0 unless its insulation flag is set. It is read only under that same flag
@@ -390,8 +391,8 @@ Public Class ctrStrutture_Wizard
             rigaAss.Descrizione = Cassonetto.Nome
             rigaAss.Sopra = True
             rigaAss.Posizione = 1
-            rigaAss.DeltaH = .3 + struttura.Altezza
-            rigaAss.DeltaHBar = .15 + struttura.Altezza / 2
+            rigaAss.DeltaH = .3 + struttura.Altezza / 100
+            rigaAss.DeltaHBar = .15 + struttura.Altezza / 100 / 2
             rigaAss.U = Cassonetto.U
 
             ' Index 0 puts the box row first in the association list.
@@ -626,8 +627,8 @@ Public Class ctrStrutture_Wizard
         On Error Resume Next
 
         ' The box element is looked up or created once and then reused by every window with a box
-        ' until the cache is cleared.
-        If Cassonetto IsNot Nothing Then Exit Sub
+        ' of the same insulation until the cache is cleared.
+        If Cassonetto IsNot Nothing AndAlso Cassonetto.U = If(isolato, 1, 6) Then Exit Sub
 
         ' An insulated box uses U = 1 and a plain one U = 6. An existing prefabricated element is
         ' reused only when it has a single U equal to this value exactly.
@@ -677,9 +678,9 @@ Public Class ctrStrutture_Wizard
 
         On Error Resume Next
 
-        ' Once loaded, the glass is reused until MostraElencoStrutture clears it. Later windows in
-        ' the same run do not look it up again.
-        If Vetro IsNot Nothing Then Exit Sub
+        ' Once loaded, the glass is reused for the same glass type until MostraElencoStrutture
+        ' clears it. Later windows with that type do not look it up again.
+        If Vetro IsNot Nothing AndAlso VetroTipo = tipo Then Exit Sub
 
         Dim nome As String = String.Empty
 
@@ -697,6 +698,7 @@ Public Class ctrStrutture_Wizard
         End Select
 
         Vetro = New Opaca(ClGlobal.prog, ClGlobal.folderTemp)
+        VetroTipo = tipo
         Vetro.fast = False
 
         Vetro.RetrieveFromDescrizione(ClGlobal.File_DB, nome, False, cnn)
@@ -998,7 +1000,9 @@ Public Class ctrStrutture_Wizard
 
     Private Sub tblPulsanti_Paint(sender As Object, e As PaintEventArgs) Handles tblPulsanti.Paint
 
-        e.Graphics.DrawLine(New Pen(Color.FromArgb(181, 181, 181)), 0, 0, tblPulsanti.Width - 1, 0)
+        Using penna As New Pen(Color.FromArgb(181, 181, 181))
+            e.Graphics.DrawLine(penna, 0, 0, tblPulsanti.Width - 1, 0)
+        End Using
 
     End Sub
 
@@ -1113,14 +1117,14 @@ Public Class ctrStrutture_Wizard
 
         Dim doCalcoloULimite As Boolean = IstanzaWizard.IsolamentoOpache OrElse IstanzaWizard.IsolamentoSolai OrElse IstanzaWizard.IsolamentoCopertura
 
-        ' This block runs only while MaterialeCappotto is still Nothing. The insulating material
-        ' and U limits found on the first insulated run therefore stay in use for later runs.
+        ' The insulating material is loaded only while MaterialeCappotto is still Nothing, so the
+        ' one found on the first insulated run stays in use for later runs. The U limits are
+        ' recomputed on every insulated run.
         If doCalcoloULimite AndAlso MaterialeCappotto Is Nothing Then
             CaricaCappotto()
-
-            CalcolaULimite()
-
         End If
+
+        If doCalcoloULimite Then CalcolaULimite()
 
     End Sub
 
