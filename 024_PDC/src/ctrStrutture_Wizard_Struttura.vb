@@ -335,6 +335,7 @@ Public Class ctrStrutture_Wizard_Struttura
             .OverRideColor = False
         End With
         Disegno.Disegna(g, New Rectangle(0, 0, CInt(w), CInt(h)), 0.9F, False, False)
+        g.Dispose()
 
         PictureBox1.SizeMode = PictureBoxSizeMode.CenterImage
         PictureBox1.Image = i
