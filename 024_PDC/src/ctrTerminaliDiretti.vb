@@ -39,8 +39,8 @@ Public Class ctrTerminaliDiretti
     Dim listaLocali As New StringCollection
     Dim listaGen As New StringCollection
     ''' <summary>
-    ''' Maps room name to its index in frmMAIN.ilProgetto.locali. Entries persist across New_Load
-    ''' calls, and only the first index per name is kept, so two rooms with the same name share one
+    ''' Maps room name to its index in frmMAIN.ilProgetto.locali. It is rebuilt on each New_Load
+    ''' call, and only the first index per name is kept, so two rooms with the same name share one
     ''' index.
     ''' </summary>
     Dim listaIDLocali As New Dictionary(Of String, Integer)
@@ -170,6 +170,7 @@ Public Class ctrTerminaliDiretti
         foglio.RowCount = riga
         listaLocali = New StringCollection
         listaGen = New StringCollection
+        listaIDLocali = New Dictionary(Of String, Integer)
 
 
         singoloLocale = _guidlocale <> ""
@@ -255,7 +256,8 @@ Public Class ctrTerminaliDiretti
 
         For r As Integer = 1 To foglio.RowCount Step 1
             If foglio.Item(r, ECOL.NOME).Text <> "" Then
-                ' Rows with a blank NOME are skipped.
+                ' Rows with a blank NOME or without a room index are skipped.
+                If Not IsNumeric(foglio.Item(r, ECOL.GUIDLOCALE).Text) Then Continue For
                 idLocale = CInt(foglio.Item(r, ECOL.GUIDLOCALE).Text)
                 locale = frmMAIN.ilProgetto.locali(idLocale)
 
