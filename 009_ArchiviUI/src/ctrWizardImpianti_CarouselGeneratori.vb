@@ -471,7 +471,8 @@ Public Class ctrWizardImpianti_CarouselGeneratori
         On Error Resume Next
 
         ' PRIMO
-        Dim indicePrimo As Integer = CInt(e.Data.GetData(DataFormats.Text))
+        Dim indicePrimo As Integer
+        If Not Integer.TryParse(TryCast(e.Data.GetData(DataFormats.Text), String), indicePrimo) Then Exit Sub
         Dim indiceUltimo As Integer = indicePrimo
         indiceUltimo = Me.FlowLayoutPanel1.Controls.IndexOf(sender)
         RaiseEvent MoveIcon(String.Format("{0}|{1}", indicePrimo.ToString, indiceUltimo.ToString), New System.EventArgs)

@@ -44,7 +44,7 @@ Public Class ctrWizardImpianti_CarouselGeneratori
 
 
     Public Sub settaTestoNuovoElemento(testo As String)
-        Label1.Text = "Aggiungi"
+        Label1.Text = testo
 
     End Sub
 
@@ -173,7 +173,13 @@ Public Class ctrWizardImpianti_CarouselGeneratori
                     testoPotenza = testoPotenza & IIf(elemento.numero = 1, "o", "i")
                 End If
             Else
-                If elemento.Potenza = 0 Then
+                If elemento.Servizi = clWizardImpianti_Generatore.E_SERVIZI.C Then
+                    If elemento.PotenzaFreddo = 0 Then
+                        testoPotenza = ""
+                    Else
+                        testoPotenza = String.Format("{0} kW", elemento.PotenzaFreddo.ToString("N2"))
+                    End If
+                ElseIf elemento.Potenza = 0 Then
                     testoPotenza = ""
                 Else
                     testoPotenza = String.Format("{0} kW", elemento.Potenza.ToString("N2"))
@@ -484,7 +490,8 @@ Public Class ctrWizardImpianti_CarouselGeneratori
     Private Sub CtrWizardImpianti_IconaGeneratore1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles CtrWizardImpianti_IconaGeneratore5.DragDrop, CtrWizardImpianti_IconaGeneratore4.DragDrop, CtrWizardImpianti_IconaGeneratore3.DragDrop, CtrWizardImpianti_IconaGeneratore2.DragDrop, CtrWizardImpianti_IconaGeneratore1.DragDrop
         On Error Resume Next
         ' The text written by MouseMove is converted back to an Integer.
-        Dim posizioneOriginale As Integer = e.Data.GetData(DataFormats.Text)
+        Dim posizioneOriginale As Integer
+        If Not Integer.TryParse(TryCast(e.Data.GetData(DataFormats.Text), String), posizioneOriginale) Then Exit Sub
         Dim nuovaPosizione As Integer = posizioneOriginale
 
         ' per sapere in quale posizione stà nella FlowLayoutPanel
