@@ -71,6 +71,7 @@ Public Class ctrWizardImpianti_PDC
             ArchiviUI.clWizardImpianti_Helper.trovaAccumuloInCombo(dlg.idSelezione, cmbAccumulo)
             Registra()
         End If
+        dlg.Dispose()
     End Sub
 
     Private Sub cmbConAccumulo_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cmbConAccumulo.SelectionChangeCommitted
@@ -150,6 +151,7 @@ Public Class ctrWizardImpianti_PDC
                 Registra()
                 CalcolaCosto()
             End If
+            dlg.Dispose()
         Else
             ' btnTerm and btnUI only save here.
             If Not Registra() Then Exit Sub
