@@ -66,7 +66,7 @@ Public Class frmImportaDispersioniExcel
 
         ' The file is read fully into memory and closed before parsing, so the workbook is opened
         ' from a MemoryStream and not from the file handle.
-        Dim fs As New FileStream(pNomeFile, FileMode.Open)
+        Dim fs As New FileStream(pNomeFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
 
         If IsNothing(fs) Then
             MsgBox("Il file non è accessibile")
@@ -305,25 +305,26 @@ Public Class frmImportaDispersioniExcel
 
                 DispersioneIN.locale = Me.gridDispersioni(riga, iLocale).Text
                 DispersioneIN.tipo = Me.gridDispersioni(riga, iTipo).Text
+                DispersioneIN.beta = 0.9
 
                 If String.IsNullOrEmpty(gridDispersioni(riga, iBase).Text) Then
                     baseOPorta = 0.0
                 Else
-                    ' This is an implicit string to Single conversion, so it follows the current
-                    ' culture's decimal separator. The area below uses ConvertiNum instead.
-                    baseOPorta = gridDispersioni(riga, iBase).Text
+                    ' This string to Single parsing follows the current culture's decimal
+                    ' separator. The area below uses ConvertiNum instead.
+                    If Not Single.TryParse(gridDispersioni(riga, iBase).Text, baseOPorta) Then Continue For
                 End If
 
                 If String.IsNullOrEmpty(gridDispersioni(riga, iAltezza1).Text) Then
                     altezzaOPorta = 0.0
                 Else
-                    altezzaOPorta = gridDispersioni(riga, iAltezza1).Text
+                    If Not Single.TryParse(gridDispersioni(riga, iAltezza1).Text, altezzaOPorta) Then Continue For
                 End If
 
                 If String.IsNullOrEmpty(gridDispersioni(riga, iSpessore).Text) Then
                     spessore = 0.0
                 Else
-                    spessore = gridDispersioni(riga, iSpessore).Text
+                    If Not Single.TryParse(gridDispersioni(riga, iSpessore).Text, spessore) Then Continue For
                 End If
 
                 If String.IsNullOrEmpty(gridDispersioni(riga, iArea).Text) Then
@@ -400,7 +401,6 @@ Public Class frmImportaDispersioniExcel
                 ' This converts the structure's centimetre dimensions back to metres.
                 DispersioneIN.L = Cod_strati.L / 100
                 DispersioneIN.H1 = Cod_strati.H1 / 100
-                DispersioneIN.beta = 0.9
 
                 DispersioneIN.sup = sup
 
