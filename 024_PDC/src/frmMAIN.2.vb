@@ -423,10 +423,15 @@ Partial Public Class frmMAIN
             ilProgetto.WriteXml(myXmlTextWriter4)
             myXmlTextWriter4.Close()
             stream4.Close()
+            ' A file that could not be opened for writing leaves its stream Nothing.
+            If stream1 Is Nothing OrElse stream2 Is Nothing OrElse stream4 Is Nothing Then
+                MsgBox("Non riesco a scrivere i dati del progetto. Il progetto non è stato salvato", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TERMOLOG")
+                Return False
+            End If
 
 
             ''COMPRIME IL TUTTO
-            IO_ComprimiProgettoCorrente()
+            If Not IO_ComprimiProgettoCorrente() Then Return False
 
             ' Thumbnail and description sidecars are named after the archive's file name, so they
             ' follow the file if it is renamed by a later save.
@@ -497,6 +502,11 @@ Partial Public Class frmMAIN
             ' from it.
             TERMOLOG.Archivi.Globale.nomeFilePDCSmart = FName
             IO_DecomprimiProgettoCorrente()
+            If Not System.IO.File.Exists(File_Progetto) OrElse Not System.IO.File.Exists(System.IO.Path.Combine(folderTemp, "PDCSmart.xml")) Then
+                MsgBox("Il file " & FName & " è danneggiato o incompleto. Non riesco ad aprire il progetto", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TERMOLOG")
+                IO_Nuovo(True)
+                Return False
+            End If
 
             'legge il progetto PDC SMART
             prog = New clProgetto(folderTemp, False)
