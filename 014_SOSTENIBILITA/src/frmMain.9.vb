@@ -246,7 +246,7 @@ Partial Public Class frmMain
             ' temp folder passed on the command line elsewhere is left in place.
             If ClGlobal.folderTemp.ToLower.StartsWith(System.IO.Path.Combine(Programma.Folder_Temp2.ToLower, "temp_")) Then
                 If Directory.Exists(ClGlobal.folderTemp.ToLower) Then
-                    If ClGlobal.folderTemp.ToLower.StartsWith(Programma.Folder_Temp2.ToLower) Then RmDir(ClGlobal.folderTemp)
+                    If ClGlobal.folderTemp.ToLower.StartsWith(Programma.Folder_Temp2.ToLower) Then Directory.Delete(ClGlobal.folderTemp, True)
                 End If
 
             End If

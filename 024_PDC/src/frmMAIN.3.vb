@@ -299,9 +299,9 @@ Partial Public Class frmMAIN
                 app = My.Application.CommandLineArgs(2)
             End If
             Dim nomeFile As String = args(0)
-            ' Length is 1 only when no argument was passed. Any argument makes the second one the
-            ' temp folder, which is then created if missing.
-            If args.Length = 1 Then
+            ' Without a second argument a new temp folder is used. Otherwise the second argument
+            ' is the temp folder, which is then created if missing.
+            If args.Length = 1 OrElse String.IsNullOrEmpty(args(1)) Then
                 ClGlobal.folderTemp = Programma.GetTempFolder
                 If Programma.IsProva AndAlso (Programma.ProvaScaduta Or Programma.ProvaEDemo) Then
                     app = " demo"
@@ -374,7 +374,7 @@ Partial Public Class frmMAIN
                 If ClGlobal.folderTemp.ToLower.StartsWith(IO.Path.Combine(Programma.Folder_Temp2.ToLower, "temp_")) Then
                     If Directory.Exists(ClGlobal.folderTemp.ToLower) Then
                         If ClGlobal.folderTemp.ToLower.StartsWith(Programma.Folder_Temp2.ToLower) Then
-                            RmDir(ClGlobal.folderTemp)
+                            Directory.Delete(ClGlobal.folderTemp, True)
                         End If
                     End If
                 End If

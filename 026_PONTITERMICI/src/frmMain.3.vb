@@ -434,7 +434,7 @@ Partial Public Class frmMain
             If (Me.FolderTemp.ToLower <> "") AndAlso (Me.FolderTemp.ToLower.StartsWith(System.IO.Path.Combine(Programma.Folder_Temp2.ToLower, "temp_")) Or (Me.FolderTemp.ToLower.EndsWith("temp_ponte_fem"))) Then
                 If System.IO.Directory.Exists(Me.FolderTemp.ToLower) Then
                     If (Me.FolderTemp.ToLower.StartsWith(Programma.Folder_Temp2.ToLower)) Then
-                        RmDir(Me.FolderTemp)
+                        Directory.Delete(Me.FolderTemp, True)
                     End If
 
                 End If

@@ -336,7 +336,7 @@ Partial Public Class frmMAIN
             If FolderTemp.ToLower.StartsWith(IO.Path.Combine(Programma.Folder_Temp2.ToLower, "temp_")) Then
                 If System.IO.Directory.Exists(FolderTemp.ToLower) Then
                     If FolderTemp.ToLower.StartsWith(Programma.Folder_Temp2.ToLower) Then
-                        Microsoft.VisualBasic.RmDir(FolderTemp)
+                        System.IO.Directory.Delete(FolderTemp, True)
                     End If
                 End If
             End If

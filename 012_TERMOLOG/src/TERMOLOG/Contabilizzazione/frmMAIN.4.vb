@@ -459,7 +459,7 @@ Partial Public Class frmMAIN
                 If FolderTemp.ToLower.StartsWith(Path.Combine(Programma.Folder_Temp2.ToLower, "temp_")) Then
                     If Directory.Exists(FolderTemp.ToLower) Then
                         If FolderTemp.ToLower.StartsWith(Programma.Folder_Temp2.ToLower()) Then
-                            FileSystem.RmDir(FolderTemp)
+                            Directory.Delete(FolderTemp, True)
                         End If
                     End If
                 End If
