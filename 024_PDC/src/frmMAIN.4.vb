@@ -403,17 +403,18 @@ Partial Public Class frmMAIN
                 pnlTabStampa.Visible = True
 
                 PreparaVariabiliGlobali()
-                Dim s As New frmStampa()
-                If s.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    ' The report is looked for in the temp folder after the dialog closes with OK.
-                    ' If it is missing, nothing opens. If present, it opens with the application
-                    ' associated with .docx.
-                    Dim s1 As String = Path.Combine(ClGlobal.folderTemp, "relazionepdc.docx")
-                    If Not File.Exists(s1) Then
-                        Return
+                Using s As New frmStampa()
+                    If s.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                        ' The report is looked for in the temp folder after the dialog closes with OK.
+                        ' If it is missing, nothing opens. If present, it opens with the application
+                        ' associated with .docx.
+                        Dim s1 As String = Path.Combine(ClGlobal.folderTemp, "relazionepdc.docx")
+                        If Not File.Exists(s1) Then
+                            Return
+                        End If
+                        System.Diagnostics.Process.Start(s1)
                     End If
-                    System.Diagnostics.Process.Start(s1)
-                End If
+                End Using
                 Return
             Case Else
 
@@ -430,6 +431,7 @@ Partial Public Class frmMAIN
         If (Aiuto_getDispersioni()) Then
             Dim f As New frmAiutoDispersioni
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
@@ -559,6 +561,7 @@ Partial Public Class frmMAIN
             Dim s1 As String = s.nomefile
             IO_Apri(s1, False, False)
         End If
+        s.Dispose()
 
     End Sub
 
