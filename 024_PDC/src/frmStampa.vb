@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 
 Public Class frmStampa
     ''' <summary>
-    ''' The report's existence at this path after the work ends is the only success signal.
+    ''' The report's existence at this path after the work ends, unless the work was cancelled, is the success signal.
     ''' </summary>
     Dim nf As String = Path.Combine(ClGlobal.folderTemp, "relazionepdc.docx")
 
@@ -32,13 +32,17 @@ Public Class frmStampa
         If File.Exists(nf) Then
             File.Delete(nf)
         End If
+        If File.Exists(nf) Then
+            e.Cancel = True
+            Exit Sub
+        End If
         Dim oclRelazionePDC As New clRelazionePDC()
         oclRelazionePDC.BackgroundWorker1 = BackgroundWorker1
         oclRelazionePDC.stampa(nf)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-        If File.Exists(nf) Then
+        If Not e.Cancelled AndAlso File.Exists(nf) Then
             DialogResult = DialogResult.OK
         Else
             DialogResult = DialogResult.No
