@@ -44,17 +44,17 @@ Public Class frmTaglia
                     poly.Add(New Point2D(PuntoTagliato.X + sizeLati, sizeLati))
                 Case 2 ' "Inclinata"
                     ' Degrees to radians, e.g. 30 becomes 0.5236.
-                    Angolo = Convert.ToDouble(txtAngolo.Value) * Math.PI / 180
-                    Dim VersoreTaglio As New Vector2D(Math.Cos(Angolo), Math.Sin(Angolo))
+                    Dim angoloRad As Double = Convert.ToDouble(txtAngolo.Value) * Math.PI / 180
+                    Dim VersoreTaglio As New Vector2D(Math.Cos(angoloRad), Math.Sin(angoloRad))
                     ' Clockwise perpendicular of the direction, so at 0 degrees the normal is
                     ' (0,-1) and a positive distance moves the line down.
                     Dim versoreOrtogonalTaglio As Vector2D = New Vector2D(VersoreTaglio.Y, -VersoreTaglio.X)
                     PuntoTagliato = New Point2D(Punto.X + Convert.ToDouble(txtDistanza.Value) * versoreOrtogonalTaglio.X, Punto.Y + Convert.ToDouble(txtDistanza.Value) * versoreOrtogonalTaglio.Y)
                     poly.Add(New Point2D(PuntoTagliato.X + sizeLati * VersoreTaglio.X, PuntoTagliato.Y + sizeLati * VersoreTaglio.Y))
-                    poly.Add(New Point2D(-(PuntoTagliato.X + sizeLati * VersoreTaglio.X), -(PuntoTagliato.Y + sizeLati * VersoreTaglio.Y)))
+                    poly.Add(New Point2D(PuntoTagliato.X - sizeLati * VersoreTaglio.X, PuntoTagliato.Y - sizeLati * VersoreTaglio.Y))
                     ' These two corners shift the first two by 1000 along the normal. The
                     ' reflected polygon subtracts it instead.
-                    poly.Add(New Point2D(-(PuntoTagliato.X + sizeLati * VersoreTaglio.X) + sizeLati * versoreOrtogonalTaglio.X, -(PuntoTagliato.Y + sizeLati * VersoreTaglio.Y) + sizeLati * versoreOrtogonalTaglio.Y))
+                    poly.Add(New Point2D(PuntoTagliato.X - sizeLati * VersoreTaglio.X + sizeLati * versoreOrtogonalTaglio.X, PuntoTagliato.Y - sizeLati * VersoreTaglio.Y + sizeLati * versoreOrtogonalTaglio.Y))
                     poly.Add(New Point2D(PuntoTagliato.X + sizeLati * VersoreTaglio.X + sizeLati * versoreOrtogonalTaglio.X, PuntoTagliato.Y + sizeLati * VersoreTaglio.Y + sizeLati * versoreOrtogonalTaglio.Y))
 
             End Select
@@ -91,13 +91,13 @@ Public Class frmTaglia
                     poly.Add(New Point2D(-(PuntoTagliato.X + sizeLati), -(sizeLati)))
                     poly.Add(New Point2D(PuntoTagliato.X + sizeLati, -sizeLati))
                 Case 2 ' "Inclinata"
-                    Angolo = Convert.ToDouble(txtAngolo.Value) * Math.PI / 180
-                    Dim VersoreTaglio As New Vector2D(Math.Cos(Angolo), Math.Sin(Angolo))
+                    Dim angoloRad As Double = Convert.ToDouble(txtAngolo.Value) * Math.PI / 180
+                    Dim VersoreTaglio As New Vector2D(Math.Cos(angoloRad), Math.Sin(angoloRad))
                     Dim versoreOrtogonalTaglio As Vector2D = New Vector2D(VersoreTaglio.Y, -VersoreTaglio.X)
                     PuntoTagliato = New Point2D(Punto.X + Convert.ToDouble(txtDistanza.Value) * versoreOrtogonalTaglio.X, Punto.Y + Convert.ToDouble(txtDistanza.Value) * versoreOrtogonalTaglio.Y)
                     poly.Add(New Point2D(PuntoTagliato.X + sizeLati * VersoreTaglio.X, PuntoTagliato.Y + sizeLati * VersoreTaglio.Y))
-                    poly.Add(New Point2D(-(PuntoTagliato.X + sizeLati * VersoreTaglio.X), -(PuntoTagliato.Y + sizeLati * VersoreTaglio.Y)))
-                    poly.Add(New Point2D(-(PuntoTagliato.X + sizeLati * VersoreTaglio.X) - sizeLati * versoreOrtogonalTaglio.X, -(PuntoTagliato.Y + sizeLati * VersoreTaglio.Y) - sizeLati * versoreOrtogonalTaglio.Y))
+                    poly.Add(New Point2D(PuntoTagliato.X - sizeLati * VersoreTaglio.X, PuntoTagliato.Y - sizeLati * VersoreTaglio.Y))
+                    poly.Add(New Point2D(PuntoTagliato.X - sizeLati * VersoreTaglio.X - sizeLati * versoreOrtogonalTaglio.X, PuntoTagliato.Y - sizeLati * VersoreTaglio.Y - sizeLati * versoreOrtogonalTaglio.Y))
                     poly.Add(New Point2D(PuntoTagliato.X + sizeLati * VersoreTaglio.X - sizeLati * versoreOrtogonalTaglio.X, PuntoTagliato.Y + sizeLati * VersoreTaglio.Y - sizeLati * versoreOrtogonalTaglio.Y))
 
             End Select
