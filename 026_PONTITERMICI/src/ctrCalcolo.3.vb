@@ -297,7 +297,7 @@ Partial Public Class ctrCalcolo
             ilPonte.QualitaMESH.AreaMassima = quality.AreaMaximum
             ilPonte.QualitaMESH.AreaMinima = quality.AreaMinimum
             ilPonte.QualitaMESH.AlphaAverage = quality.AlphaAverage
-            ilPonte.QualitaMESH.NumeroTriangoli = quality.Bandwidth
+            ilPonte.QualitaMESH.NumeroTriangoli = mesh.Triangles.Count
         End If
 
 
@@ -416,16 +416,15 @@ Partial Public Class ctrCalcolo
         qualeFemMesh.ColorMethod = colorMethodType.byLayer
         qualeFemMesh.ElementEdgeColor = Color.Gray
         Dim c As Integer
-        ' Materials are taken by a running count of non-empty region groups, not by region index,
-        ' so material c lines up with polygon c only while every region index from 1 up has at
-        ' least one triangle.
+        ' Materials are taken by region index, so each region group uses the material of its
+        ' own polygon even when some regions have no triangles.
         For i As Integer = 1 To tria.GetUpperBound(0)
             If tria(i) Is Nothing Then
                 Continue For
             End If
             m = New devDept.Eyeshot.Entities.Mesh(punti, tria(i))
             c += 1
-            qualeFemMesh.MergeWith(m.ConvertToFemMesh(materiali(c), False), True)
+            qualeFemMesh.MergeWith(m.ConvertToFemMesh(materiali(i), False), True)
         Next
     End Sub
 
