@@ -351,7 +351,7 @@ Partial Public Class ctrCalcolo
 
 
 
-            laL = CreaRiga(My.Resources.N_triangoli, pLaFemMesh.Vertices.Length.ToString("N0"), "", 0)
+            laL = CreaRiga(My.Resources.N_triangoli, pLaFemMesh.Elements.Length.ToString("N0"), "", 0)
             RigheAGrid.Add(laL)
             laL = CreaRiga("∆" & My.Resources._soluzioni, pPercDiffSoluzioni.ToString("N2"), "[%]", 0)
             RigheAGrid.Add(laL)
