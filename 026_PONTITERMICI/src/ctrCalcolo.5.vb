@@ -167,7 +167,7 @@ Partial Public Class ctrCalcolo
                 WW.Math.Geometry.Segment2D.GetIntersectionParameters(cLinea2, cLinea, I01, I02)
                 Dim NuovoPunto = cLinea2.Start + I01(0) * cLinea2.GetDelta()
                 L = Math.Sqrt((NuovoPunto.X - cLinea2.Start.X) ^ 2 + (NuovoPunto.Y - cLinea2.Start.Y) ^ 2)
-                Tnodo = p2.Sz + L * (p3.Sz - p2.Sz) / cLinea2.GetLength
+                Tnodo = p3.Sz + L * (p2.Sz - p3.Sz) / cLinea2.GetLength
 
                 L = Math.Sqrt((NuovoPunto.X - x1) ^ 2 + (NuovoPunto.Y - y1) ^ 2)
                 If Not valoriT.ContainsKey(L) Then valoriT.Add(L, Tnodo)
