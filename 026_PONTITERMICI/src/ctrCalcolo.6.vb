@@ -97,7 +97,7 @@ Partial Public Class ctrCalcolo
             End If
         Next ''END FOR I -----
 
-        ilPonte.NumTriangoli = pLaFemMesh.Vertices.Length
+        ilPonte.NumTriangoli = pLaFemMesh.Elements.Length
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
