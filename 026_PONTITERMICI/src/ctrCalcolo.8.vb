@@ -67,6 +67,9 @@ Partial Public Class ctrCalcolo
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+        ' The flag is cleared once the preview closes. Any later PrintPage on this document
+        ' takes the raster path unless StampaSuStampante runs again.
+        pStampaVettore = False
     End Sub
 
     ''' <summary>
@@ -98,10 +101,12 @@ Partial Public Class ctrCalcolo
         Dim sText2 As String = TERMOLOG.Archivi.Globale.ilPonte.Note
         Dim fo2 As New Font(Me.Font.FontFamily, 8, FontStyle.Regular)
 
-        SizeText = e.Graphics.MeasureString(sText2, fo2)
+        SizeText = e.Graphics.MeasureString(sText2, fo2, CInt(printable.Width))
         ' The notes are drawn inside the page-width rectangle so that long text wraps instead of
         ' running off the page.
         e.Graphics.DrawString(sText2, fo2, Brushes.Black, New RectangleF(printable.X, nextY, printable.Width, printable.Height))
+        fo.Dispose()
+        fo2.Dispose()
 
         '/////////////////////////////////////////////////////
 
@@ -116,9 +121,6 @@ Partial Public Class ctrCalcolo
         Else
             PrintPageRaster(sender, e, nextY, VerticalOffset, printable, marginFromBorder)
         End If
-        ' The flag is cleared after every page. Any later PrintPage on this document, including
-        ' printing from the preview, takes the raster path unless StampaSuStampante runs again.
-        pStampaVettore = False
     End Sub
 
     ''' <summary>
@@ -179,6 +181,7 @@ Partial Public Class ctrCalcolo
         ' Centres the scaled image inside the print rectangle. Any leftover width or height is
         ' split equally between the two sides.
         e.Graphics.DrawImage(bm, CInt(_PrintRect.Left + (_PrintRect.Width - imgSize.Width) / 2), CInt(_PrintRect.Top + (_PrintRect.Height - imgSize.Height) / 2), imgSize.Width, imgSize.Height)
+        bm.Dispose()
 
         ViewportLayout1.Refresh()
     End Sub
@@ -279,13 +282,16 @@ Partial Public Class ctrCalcolo
 
                 ' The extension alone picks the writer, compared case-insensitively. ".dwg" writes
                 ' DWG, and any other name is written as DXF.
+                Err.Clear()
                 If sfd.FileName.ToLower.EndsWith(".dwg") Then
                     WW.Cad.IO.DwgWriter.Write(sfd.FileName, dxf)
                 Else
                     WW.Cad.IO.DxfWriter.Write(sfd.FileName, dxf, False)
                 End If
 
-                If System.IO.File.Exists(sfd.FileName) Then
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                ElseIf System.IO.File.Exists(sfd.FileName) Then
                     Dim b As MsgBoxResult = MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.Attenzione)
                     If b = MsgBoxResult.Yes Then
                         ' Opens the file with the application associated with its extension.
@@ -450,6 +456,7 @@ Partial Public Class ctrCalcolo
                 ' Because errors are skipped, this line is reached even when the export fails, so
                 ' the grid does not stay on this control.
                 Me.Controls.Remove(grid)
+                grid.Dispose()
 
 
             End If

@@ -431,12 +431,15 @@ Partial Public Class ctrDisegno
 
 
             ' Any name not ending in .dwg is written as DXF.
+            Err.Clear()
             If SaveFileDialog.FileName.ToLower.EndsWith(".dwg") Then
                 WW.Cad.IO.DwgWriter.Write(SaveFileDialog.FileName, dxfModel)
             Else
                 WW.Cad.IO.DxfWriter.Write(SaveFileDialog.FileName, dxfModel, False)
             End If
-            If System.IO.File.Exists(SaveFileDialog.FileName) Then
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            ElseIf System.IO.File.Exists(SaveFileDialog.FileName) Then
                 If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.Yes Then
                     Process.Start(SaveFileDialog.FileName)
                 End If

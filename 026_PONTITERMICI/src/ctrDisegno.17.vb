@@ -500,8 +500,8 @@ Partial Public Class ctrDisegno
         PenEdge.SetLineCap(System.Drawing.Drawing2D.LineCap.Round, System.Drawing.Drawing2D.LineCap.Round, System.Drawing.Drawing2D.DashCap.Round)
         PenSilho.SetLineCap(System.Drawing.Drawing2D.LineCap.Round, System.Drawing.Drawing2D.LineCap.Round, System.Drawing.Drawing2D.DashCap.Round)
         PenWire.SetLineCap(System.Drawing.Drawing2D.LineCap.Round, System.Drawing.Drawing2D.LineCap.Round, System.Drawing.Drawing2D.DashCap.Round)
-        ' This flag makes the next PrintPage use the hidden-lines view. PrintPage clears it, so
-        ' each vector print must set it again.
+        ' This flag makes the next preview's pages use the hidden-lines view. Print clears it
+        ' when the preview closes, so each vector print must set it again.
         pStampaVettore = True
 
 
@@ -527,6 +527,8 @@ Partial Public Class ctrDisegno
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+        ' Any later print falls back to raster until StampaSuStampante sets the flag again.
+        pStampaVettore = False
     End Sub
     Private Sub printDocument1_PrintPage(ByVal sender As System.Object,
 ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
@@ -548,8 +550,10 @@ ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.Pr
         nextY += Misure.Height + 20
         Dim noteFont As New Font(Me.Font.FontFamily, 8, FontStyle.Regular)
         Dim note As String = ilPonte.Note
-        Misure = e.Graphics.MeasureString(note, noteFont)
+        Misure = e.Graphics.MeasureString(note, noteFont, CInt(printRect.Width))
         e.Graphics.DrawString(note, noteFont, Brushes.Black, New RectangleF(printRect.X, nextY, printRect.Width, printRect.Height))
+        TitoloFont.Dispose()
+        noteFont.Dispose()
 
         ' A 100-unit gap separates the notes from the drawing.
         nextY += Misure.Height + verticalOffset
@@ -566,8 +570,6 @@ ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.Pr
             ' print the viewport image
             PrintPageRaster(sender, e, nextY, verticalOffset, printRect, marginFromBorder)
         End If
-        ' Any later print falls back to raster until StampaSuStampante sets the flag again.
-        pStampaVettore = False
 
     End Sub
     Private Sub PrintPageVector(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByRef nextY As Single, ByVal verticalOffset As Integer, ByVal printable As RectangleF, ByVal marginFromBorder As Integer)
