@@ -144,7 +144,11 @@ Partial Public Class ctrDisegno
 
 					' This maps the largest lambda to 0 and the smallest to 1. For example, with a
 					' range of 0.04 to 2.0, a lambda of 1.02 gives (2.0 - 1.02) / 1.96 = 0.5.
-					ltr = (ltryMax - (Globale.ilPonte.Poligoni(i).Materiale.Lambda)) / (ltryMax - ltryMin)
+					If ltryMax > ltryMin Then
+						ltr = (ltryMax - (Globale.ilPonte.Poligoni(i).Materiale.Lambda)) / (ltryMax - ltryMin)
+					Else
+						ltr = 0
+					End If
 
 					lMesh.Color = CostantiColori.interPolateColor(cColLambdaL, cColLambdaH, ltr, lSemitrasparenza)
 
@@ -156,7 +160,11 @@ Partial Public Class ctrDisegno
 						ltrNum = 200 / Globale.ilPonte.Poligoni(i).Materiale.DeltaU
 					End If
 
-					ltr = (ltrmMax - ltrNum) / (ltrmMax - ltrmMin)
+					If ltrmMax > ltrmMin Then
+						ltr = (ltrmMax - ltrNum) / (ltrmMax - ltrmMin)
+					Else
+						ltr = 0
+					End If
 
 					lMesh.Color = CostantiColori.interPolateColor(cColMuL, cColMuH, ltr, lSemitrasparenza)
 
@@ -342,12 +350,12 @@ Partial Public Class ctrDisegno
 			t.Alignment = devDept.Eyeshot.Entities.Text.alignmentType.MiddleCenter
 			t.EntityData = i.ToString
 
-			Dim vv As New devDept.Geometry.Vector2D(lista.Item(i).x - lista.Item(i).x, lista.Item(i).y - lista.Item(i).y)
+			Dim vv As New devDept.Geometry.Vector2D(lista.Item(i).x - sm.LineaDiCalcolo.Punti(i).x, lista.Item(i).y - sm.LineaDiCalcolo.Punti(i).y)
 			vv.Normalize()
 			vv *= 20
 
 			Dim l As New LeaderAndText(lista.Item(i).x, lista.Item(i).y, 0.1, txt, fText, Color.Black, vv)	'ora è in CM
-			l.LabelData = $"{Globale.ilPonte.Poligoni(id).GUID}|{i.ToString}"
+			l.LabelData = $"{sm.GUID}|{i.ToString}"
 			l.Selectable = True
 
 			If vv.X > 0 AndAlso vv.Y > 0 Then
