@@ -135,6 +135,8 @@ Partial Public Class ctrDisegno
 
         For id = 0 To ilPonte.Quote.Count - 1
 
+            Err.Clear()
+
             PuntoA_IN_X = Math.Round(ilPonte.Quote(id).PuntoA.x, 5)
             PuntoA_IN_Y = Math.Round(ilPonte.Quote(id).PuntoA.y, 5)
             PuntoB_IN_X = Math.Round(ilPonte.Quote(id).PuntoB.x, 5)
@@ -170,6 +172,8 @@ Partial Public Class ctrDisegno
                 Quota = New LinearDim(Plane.XY, New Point2D(PuntoA_IN_X, PuntoA_IN_Y), New Point2D(PuntoB_IN_X, PuntoB_IN_Y), New Point2D(PuntoC_IN_X, PuntoC_IN_Y), altezzaTestoQuota)
                 dist = Math.Abs(PuntoC_IN_Y - PuntoA_IN_Y)
             End If
+
+            If Err.Number <> 0 Then Continue For
 
             Quota.TextLocation = ilPonte.Quote(id).TextLocation
             Quota.Alignment = devDept.Eyeshot.Entities.Text.alignmentType.TopCenter
