@@ -401,7 +401,7 @@ Partial Public Class ctrDisegno
 
                     Dim vettore As New WW.Math.Vector2D(ilPonte.LineeCostruzione(i).PuntoB.x - ilPonte.LineeCostruzione(i).PuntoA.x, ilPonte.LineeCostruzione(i).PuntoB.y - ilPonte.LineeCostruzione(i).PuntoA.y)
                     vettore.Normalize()
-                    ilPonte.LineeCostruzione(i).Angolo = Math.Round(WW.Math.Vector2D.GetAngle(vettore, WW.Math.Vector2D.XAxis) * 180 / Math.PI, 3)
+                    ilPonte.LineeCostruzione(i).Angolo = Math.Round(WW.Math.Vector2D.GetAngle(WW.Math.Vector2D.XAxis, vettore) * 180 / Math.PI, 3)
                 End If
             Next
         End If
