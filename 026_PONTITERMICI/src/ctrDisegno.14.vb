@@ -83,6 +83,8 @@ Partial Public Class ctrDisegno
                         'trasla il punto p
                         Globale.ilPonte.SegmentiDiMisura(SS).LineaDiCalcolo.Punti(S).x += deltaX
                         Globale.ilPonte.SegmentiDiMisura(SS).LineaDiCalcolo.Punti(S).y += deltaY
+                        Globale.ilPonte.SegmentiDiMisura(SS).LineaDiCalcolo.Punti(S + 1).x += deltaX
+                        Globale.ilPonte.SegmentiDiMisura(SS).LineaDiCalcolo.Punti(S + 1).y += deltaY
 
                         ' The measuring segment's own endpoints move only when pA lies on the
                         ' segment A-B.
@@ -165,29 +167,6 @@ Partial Public Class ctrDisegno
                         Globale.ilPonte.Quote(qq).PuntoB.y += deltaY
                         Globale.ilPonte.Quote(qq).PuntoC.x += deltaX
                         Globale.ilPonte.Quote(qq).PuntoC.y += deltaY
-
-                    End If
-                Next
-            End If
-
-            If btnVisibile_Rif.Checked And Not btnLock_rif.Checked Then
-                For L = 0 To Globale.ilPonte.LineeCostruzione.Count - 1
-                    If soloSuSelezione AndAlso Not Globale.ilPonte.LineeCostruzione(L).Selezionato Then
-                        Continue For
-                    End If
-
-                    If getSegmento(Globale.ilPonte.LineeCostruzione(L).PuntoA.toPoint2D, Globale.ilPonte.LineeCostruzione(L).PuntoB.toPoint2D, pA) Then
-                        If Not bModificato Then
-                            Undo_Push(True)
-                            bModificato = True
-                        End If
-                        'trasla il punto A e B
-                        Globale.ilPonte.LineeCostruzione(L).PuntoA.x += deltaX
-                        Globale.ilPonte.LineeCostruzione(L).PuntoA.y += deltaY
-                        Globale.ilPonte.LineeCostruzione(L).PuntoB.x += deltaX
-                        Globale.ilPonte.LineeCostruzione(L).PuntoB.y += deltaY
-                        Globale.ilPonte.LineeCostruzione(L).PuntoC.x += deltaX
-                        Globale.ilPonte.LineeCostruzione(L).PuntoC.y += deltaY
 
                     End If
                 Next
@@ -350,7 +329,7 @@ Partial Public Class ctrDisegno
             PoligoniSelezionati(p).GUID = Guid.NewGuid.ToString
             '       Trasla
             PoligoniSelezionati(p).Trasla(dx, dy)
-            Globale.ilPonte.Poligoni.Add(PoligoniSelezionati(p))
+            Globale.ilPonte.Poligoni.Add(PoligoniSelezionati(p).Clone)
         Next
         '   disegna
         Disegna(True)
@@ -368,14 +347,17 @@ Partial Public Class ctrDisegno
 
         Dim bTrovato As Boolean
         Dim MaterialeAssegnato As Materiale = Nothing
-        ' The model's own Materiale instance with the same Id is used rather than the copied
-        ' clone, so the copy reflects that material's current data in the model.
+        ' The model's own Materiale instance with the same Id is used, when one exists, rather than
+        ' the copied clone, so the copy reflects that material's current data in the model.
         For p = 0 To Globale.ilPonte.Poligoni.Count - 1
             If Globale.ilPonte.Poligoni(p).Materiale.Id = MaterialeSelezionato.Id Then
                 MaterialeAssegnato = Globale.ilPonte.Poligoni(p).Materiale
                 Exit For
             End If
         Next
+        If MaterialeAssegnato Is Nothing Then
+            MaterialeAssegnato = MaterialeSelezionato
+        End If
 
         '   Su click uso esattamente la procedura del point and click scegliendo il materiale gia' copiato
         For Each E As Entity In ViewportLayout1.Entities
