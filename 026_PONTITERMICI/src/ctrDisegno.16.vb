@@ -147,6 +147,7 @@ Partial Public Class ctrDisegno
 
                 Disegna(True)
             End If
+            frmPoligoni.Dispose()
         Else
             MsgBox(My.Resources.Devi_selezionare_almeno_due_po, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
@@ -180,6 +181,9 @@ Partial Public Class ctrDisegno
         pUndoRedo.Push(nomeFileUndo)
         IO_SalvaFast(nomeFileUndo)
         ' A new edit discards the redo history.
+        For Each nomeFileRedo As String In pUndoRedoShadow
+            If IO.File.Exists(nomeFileRedo) Then IO.File.Delete(nomeFileRedo)
+        Next
         pUndoRedoShadow.Clear()
     End Sub
 
@@ -231,6 +235,7 @@ Partial Public Class ctrDisegno
                 IO_SalvaFast(nomeFileUndo)
                 IO_CaricaFast(nomeFile)
                 IO.File.Delete(nomeFile)
+                Albero_Aggiorna(False, True)
                 Disegna(True)
                 Me.Cursor = Cursors.Arrow
             End If
@@ -420,9 +425,9 @@ Partial Public Class ctrDisegno
                 Dim p2 As New WW.Math.Point2D(Globale.ilPonte.CondizioniAlContorno(c).PuntoB.x, Globale.ilPonte.CondizioniAlContorno(c).PuntoB.y)
                 Dim line As New DxfLine(p1, p2)
                 If Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.esterno Then
-                    line.Layer = dxfModel.Layers(3)
-                ElseIf Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.interno Then
                     line.Layer = dxfModel.Layers(2)
+                ElseIf Globale.ilPonte.CondizioniAlContorno(c).Posizione = E_POSIZIONE.interno Then
+                    line.Layer = dxfModel.Layers(3)
                 Else
                     line.Layer = dxfModel.Layers(4)
                 End If
