@@ -445,9 +445,12 @@ Partial Public Class ctrCalcolo
                 cc.AutoFitColumns = True
                 cc.ExportBorders = True
                 Me.Controls.Add(grid)
+                Err.Clear()
                 cc.GridToExcel(grid.Model, sfd.FileName, Syncfusion.GridExcelConverter.ConverterOptions.OptionsFormatWithoutIndent)
 
-                If System.IO.File.Exists(sfd.FileName) Then
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                ElseIf System.IO.File.Exists(sfd.FileName) Then
                     Dim b As MsgBoxResult = MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.Attenzione)
                     If b = MsgBoxResult.Yes Then
                         System.Diagnostics.Process.Start(sfd.FileName)

@@ -132,9 +132,12 @@ Partial Public Class ctrDisegno
             ' written.
             Controls.Add(griglia)
 
+            Err.Clear()
             converterControl.GridToExcel(griglia.Model, openFileDialog1.FileName, CType(2, Syncfusion.GridExcelConverter.ConverterOptions))
 
-            If System.IO.File.Exists(openFileDialog1.FileName) Then
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, vbExclamation, My.Resources.Attenzione)
+            ElseIf System.IO.File.Exists(openFileDialog1.FileName) Then
                 If MsgBox(My.Resources.Vuoi_aprire_il_file_appena_esp, vbQuestion + vbYesNo, My.Resources.Attenzione) = vbYes Then
                     System.Diagnostics.Process.Start(openFileDialog1.FileName)
                 End If
@@ -240,9 +243,12 @@ Partial Public Class ctrDisegno
                     ' Blank rows are skipped, so trailing line breaks add no points.
                     If D(r2) <> "" Then
                         righe = D(r2).Split(Chr(9))
+                        Err.Clear()
                         Ts = righe(C)
                         Tp = righe(C + 1)
-                        pd.Punti.Add(New PonteTermicoFEM_Punto(Ts, Tp))
+                        If Err.Number = 0 Then
+                            pd.Punti.Add(New PonteTermicoFEM_Punto(Ts, Tp))
+                        End If
                     End If
                 Next
 
@@ -487,6 +493,8 @@ Partial Public Class ctrDisegno
 
         Dim filename = stp.Stampa(tx, folderTemp, ilPonte)
 
+        tx.Dispose()
+
         Return filename
     End Function
     Public Sub StampaSuStampante()
@@ -606,6 +614,7 @@ ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.Pr
         CInt(imgRectTemp.Left + (imgRectTemp.Width - scaledSize.Width) / 2), _
         CInt(imgRectTemp.Top + (imgRectTemp.Height - scaledSize.Height) / 2), _
         scaledSize.Width, scaledSize.Height)
+        bmp.Dispose()
         Me.ViewportLayout1.Refresh()
     End Sub
 
