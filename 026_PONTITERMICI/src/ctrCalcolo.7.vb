@@ -542,6 +542,7 @@ Partial Public Class ctrCalcolo
         Me.zoomTutto()
 
         Dim nomeFile As String
+        Dim img As Drawing.Image
 
         Dim aidiagramma As Integer = Diagramma
         Dim waspcalcoloPSI As Boolean = pCalcoloPSI
@@ -560,7 +561,9 @@ Partial Public Class ctrCalcolo
                           1500 * Me.ViewportLayout1.Height / Me.ViewportLayout1.Width))
         nomeFile = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "png_mesh.png")
         ' The image goes through the system clipboard, so whatever the user had there is replaced.
-        Windows.Forms.Clipboard.GetImage().Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
+        img = Windows.Forms.Clipboard.GetImage()
+        img.Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
 
         pCalcoloPSI = True
         Me.ViewportLayout1.Layers(5).Visible = False
@@ -570,7 +573,9 @@ Partial Public Class ctrCalcolo
         Me.ViewportLayout1.CopyToClipboardRaster(New Drawing.Size(1500,
                           1500 * Me.ViewportLayout1.Height / Me.ViewportLayout1.Width))
         nomeFile = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "png_calcolo.png")
-        Windows.Forms.Clipboard.GetImage().Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
+        img = Windows.Forms.Clipboard.GetImage()
+        img.Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
 
         pCalcoloPSI = False
         Me.ViewportLayout1.Layers(5).Visible = True
@@ -580,7 +585,9 @@ Partial Public Class ctrCalcolo
         Me.ViewportLayout1.CopyToClipboardRaster(New Drawing.Size(1500,
                           1500 * Me.ViewportLayout1.Height / Me.ViewportLayout1.Width))
         nomeFile = IO.Path.Combine(TERMOLOG.Archivi.Globale.folderTemp, "png_muffa.png")
-        Windows.Forms.Clipboard.GetImage().Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
+        img = Windows.Forms.Clipboard.GetImage()
+        img.Save(nomeFile, Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
 
 
         pCalcoloPSI = waspcalcoloPSI

@@ -500,7 +500,9 @@ Partial Public Class ctrCalcolo
             System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(path))
         End If
 
-        Clipboard.GetImage.Save(path, Imaging.ImageFormat.Png)
+        Dim img As System.Drawing.Image = Clipboard.GetImage()
+        img.Save(path, Imaging.ImageFormat.Png)
+        img.Dispose()
         ' The image only passes through the clipboard. Clearing it afterwards also discards
         ' whatever the clipboard held before this call.
         Clipboard.Clear()

@@ -469,7 +469,9 @@ Partial Public Class ctrDisegno
         Dim filename = IO.Path.Combine(folderTemp, "png_ponte.png")
         ' The picture goes through the clipboard, so whatever the clipboard held before is
         ' replaced.
-        Clipboard.GetImage.Save(filename, System.Drawing.Imaging.ImageFormat.Png)
+        Dim img As System.Drawing.Image = Clipboard.GetImage()
+        img.Save(filename, System.Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
 
         If cam IsNot Nothing AndAlso oldc > 0 Then
             ViewportLayout1.RestoreView(cam)

@@ -37,7 +37,9 @@ Partial Public Class ctrDisegno
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(fileImmagine))
         End If
 
-        Clipboard.GetImage().Save(fileImmagine, System.Drawing.Imaging.ImageFormat.Png)
+        Dim img As System.Drawing.Image = Clipboard.GetImage()
+        img.Save(fileImmagine, System.Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
         Clipboard.Clear()
 
         Dim allegato As TERMOLOG.Archivi.Allegati.clAllegato
@@ -63,7 +65,9 @@ Partial Public Class ctrDisegno
         End If
 
         ViewportLayout1.CopyToClipboardRaster()
-        Clipboard.GetImage().Save(fileImmagine, System.Drawing.Imaging.ImageFormat.Jpeg)
+        Dim img As System.Drawing.Image = Clipboard.GetImage()
+        img.Save(fileImmagine, System.Drawing.Imaging.ImageFormat.Jpeg)
+        img.Dispose()
         Clipboard.Clear()
 
     End Sub
@@ -249,7 +253,7 @@ Partial Public Class ctrDisegno
         If frmCC.ShowDialog() <> DialogResult.OK Then
             Undo_KillLast()
         Else
-            If _Pos = frmCC.CC.Tipo Then
+            If _Pos = frmCC.CC.Posizione Then
                 ' Copies the new temperature to every boundary condition with the same Posizione,
                 ' so they share one temperature.
                 For Each _CC As PonteTermicoFEM_CondizioneAlContorno In TERMOLOG.Archivi.Globale.ilPonte.CondizioniAlContorno
@@ -292,6 +296,7 @@ Partial Public Class ctrDisegno
 
 
         Else
+            Undo_KillLast()
             MsgBox(My.Resources.Il_materiale_non_appartiene_al, vbInformation, My.Resources.Attenzione)
         End If
     End Sub
