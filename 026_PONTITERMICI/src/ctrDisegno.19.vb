@@ -214,7 +214,7 @@ Partial Public Class ctrDisegno
         If Me.btnVisibile_Disegno.Checked AndAlso Not Me.btnLock_Disegno.Checked Then
             ' These points get no mark, so consecutive input points are searched as segments. When
             ' the last point of the whole list is unmarked, the wrap-around pair joins it to the
-            ' first point of pListaPuntiVic.
+            ' first typed point.
             For i = 0 To pListaPunti2.Count - 1
                 pListaPunti.Add(New PonteTermicoFEM_Punto(pListaPunti2(i).X, pListaPunti2(i).Y))
 
@@ -260,6 +260,8 @@ Partial Public Class ctrDisegno
                         yTemp = pListaPunti(i).y
                         disTemp = disT
                         SnappatoPunto = True
+                        disTempX = 0
+                        disTempY = 0
                     End If
                 End If
             Next
@@ -295,11 +297,11 @@ Partial Public Class ctrDisegno
             Dim puntoLC As WW.Math.Point2D
             Dim lineaLC As WW.Math.Geometry.Segment2D
             For i = 0 To LineeConfrontate
-                ' Indices that end a group are skipped. The last index pairs with index 0.
+                ' Indices that end a group are skipped. The last index pairs with the first typed point.
                 If ElencoPuntiSnap.Contains(i) Then Continue For
                 If i = LineeConfrontate Then
                     p1 = New WW.Math.Point2D(pListaPuntiVic(LineeConfrontate).x, pListaPuntiVic(LineeConfrontate).y)
-                    p2 = New WW.Math.Point2D(pListaPuntiVic(0).x, pListaPuntiVic(0).y)
+                    p2 = New WW.Math.Point2D(pListaPunti2(0).X, pListaPunti2(0).Y)
                 Else
                     p1 = New WW.Math.Point2D(pListaPuntiVic(i).x, pListaPuntiVic(i).y)
                     p2 = New WW.Math.Point2D(pListaPuntiVic(i + 1).x, pListaPuntiVic(i + 1).y)
@@ -327,7 +329,7 @@ Partial Public Class ctrDisegno
                     If ElencoPuntiSnap.Contains(i) Then Continue For
                     If i = LineeConfrontate Then
                         p1 = New WW.Math.Point2D(pListaPuntiVic(LineeConfrontate).x, pListaPuntiVic(LineeConfrontate).y)
-                        p2 = New WW.Math.Point2D(pListaPuntiVic(0).x, pListaPuntiVic(0).y)
+                        p2 = New WW.Math.Point2D(pListaPunti2(0).X, pListaPunti2(0).Y)
                     Else
                         p1 = New WW.Math.Point2D(pListaPuntiVic(i).x, pListaPuntiVic(i).y)
                         p2 = New WW.Math.Point2D(pListaPuntiVic(i + 1).x, pListaPuntiVic(i + 1).y)
@@ -468,9 +470,9 @@ Partial Public Class ctrDisegno
     '      [distanza di costruzione]<<[angolo in gradi] --> inserisce la distanza dal punto vicino e l’inclinazione riferita alla linea che lo unisce al punto precedente
     Private Sub Edit_InputDaTastiera(Testo As String)
         ' Checks run in this order: "<<", "<", a plain number, ";", then "x". CDbl reads decimals
-        ' with the current culture's separator. A value it cannot parse raises an error that is
-        ' skipped, so the affected variable keeps its default and the input is not rejected.
-        On Error Resume Next
+        ' with the current culture's separator. A value it cannot parse raises an error, and the
+        ' input is rejected with a message.
+        On Error GoTo Errore
         Testo = Trim(Testo)
         If Testo.Contains("<") Then
             If Testo.Contains("<<") Then
@@ -590,27 +592,28 @@ Partial Public Class ctrDisegno
         ElseIf Testo.Contains("x") Then
             '[larghezza]x[altezza] --> rettangolo a partire dall'ultimo punto
             Dim dati As String() = Split(Testo, "x")
-            ' With no previous point the index fails and is skipped, leaving x0 and y0 at 0, so
-            ' the rectangle starts at the origin.
-            Dim x0 As Double = pListaPunti2(pListaPunti2.Count - 1).X
-            Dim y0 As Double = pListaPunti2(pListaPunti2.Count - 1).Y
+            Dim larghezza As Double = CDbl(dati(0))
+            Dim altezza As Double = CDbl(dati(1))
+            ' With no previous point x0 and y0 are 0, so the rectangle starts at the origin.
+            Dim x0 As Double = If(pListaPunti2.Count > 0, pListaPunti2(pListaPunti2.Count - 1).X, 0)
+            Dim y0 As Double = If(pListaPunti2.Count > 0, pListaPunti2(pListaPunti2.Count - 1).Y, 0)
 
             ' Adds the other three corners, counterclockwise for positive sizes. From (1,1),
             ' "2x0.5" adds (3,1), (3,1.5) and (1,1.5); the last point is the first corner. Only a
             ' lowercase x is recognised.
             Dim p As New WW.Math.Point2D
-            p.X = x0 + CDbl(dati(0))
+            p.X = x0 + larghezza
             p.Y = y0
             Edit_AggiungiPunto(p.X, p.Y)
             Edit_AggiungiLinea(p.X, p.Y)
 
-            p.X = x0 + CDbl(dati(0))
-            p.Y = y0 + CDbl(dati(1))
+            p.X = x0 + larghezza
+            p.Y = y0 + altezza
             Edit_AggiungiPunto(p.X, p.Y)
             Edit_AggiungiLinea(p.X, p.Y)
 
             p.X = x0
-            p.Y = y0 + CDbl(dati(1))
+            p.Y = y0 + altezza
             Edit_AggiungiPunto(p.X, p.Y)
             Edit_AggiungiLinea(p.X, p.Y)
 
@@ -619,6 +622,10 @@ Partial Public Class ctrDisegno
             MsgBox(My.Resources.Formato_non_riconosciuto, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
 
+        ViewportLayout1.Focus()
+        Exit Sub
+Errore:
+        MsgBox(My.Resources.Formato_non_riconosciuto, MsgBoxStyle.Information, My.Resources.Attenzione)
         ViewportLayout1.Focus()
     End Sub
 
@@ -647,7 +654,7 @@ Partial Public Class ctrDisegno
             p.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.DISEGNO_A_MANO
 
             p.Nome = "Rettangolo"
-            p.Codice = "Rettangolo"
+            p.Codice = PonteTermicoFEMHelper.CodiceDisponibile(Globale.ilPonte)
 
             p.AggiungiRettangolo(Punto0.x, Punto0.y, f.Rettangolo_L, f.Rettangolo_H)
 
