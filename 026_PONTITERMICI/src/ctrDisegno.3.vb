@@ -201,7 +201,7 @@ Partial Public Class ctrDisegno
                     frmH.Aiuto = frmHelp.E_AIUTO.ruotaperpunto
 
                 Case E_EDITING.TraslaPerPunto
-                    RaiseEvent CambiatoModo(E_EDITING.RuotaPerPunto)
+                    RaiseEvent CambiatoModo(E_EDITING.TraslaPerPunto)
 
                     ViewportLayout1.ActionMode = actionType.None
                     pEntitàSelezionata = Nothing
@@ -313,6 +313,7 @@ Partial Public Class ctrDisegno
             ' A new frmHelp is built on every mode change, but it is shown only when the mode
             ' isn't the zero value and frmHelp.Mostra is set.
             If pEditing <> Nothing And frmHelp.Mostra = True Then frmH.ShowDialog()
+            frmH.Dispose()
         End Set
         Get
             Return pEditing
@@ -394,7 +395,7 @@ Partial Public Class ctrDisegno
         ' The leading spaces leave room for the warning icon drawn at the left.
         lbl2.Text = "     " & testo
 
-        lbl2.Image = Global.PONTITERMICI.My.Resources.Resources.warning_16
+        If lbl2.Image Is Nothing Then lbl2.Image = Global.PONTITERMICI.My.Resources.Resources.warning_16
         lbl2.ImageAlign = ContentAlignment.MiddleLeft
 
         ' The label is right-aligned 10 px from the panel edge; with AutoSize on, its width
