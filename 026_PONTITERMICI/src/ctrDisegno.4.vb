@@ -369,8 +369,8 @@ Partial Public Class ctrDisegno
 
                 'le nuove condizioni, seleziona tutte le condizioni (aldilà della selezione puntuale sull'oggetto...)
                 For iii As Integer = 0 To ViewportLayout1.Entities.Count - 1
-                    ' Any node name not covered above selects the measure-line entities ("M|").
-                    If ViewportLayout1.Entities(iii).EntityData.ToString.StartsWith("M|") Then
+                    ' Any node name not covered above selects the condition entities ("C|").
+                    If ViewportLayout1.Entities(iii).EntityData.ToString.StartsWith("C|") Then
                         ViewportLayout1.Entities(iii).Selected = True
                     End If
                 Next
