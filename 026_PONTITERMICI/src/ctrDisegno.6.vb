@@ -363,6 +363,7 @@ Partial Public Class ctrDisegno
                 Disegna(True)
                 Albero_Aggiorna(True, True)
                 Disegna(True)
+                pListaPunti2.Clear()
 
             Case E_EDITING.AggiungiCallout
                 If e.Button = MouseButtons.Left Then
