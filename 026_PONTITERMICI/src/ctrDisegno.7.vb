@@ -90,7 +90,7 @@ Partial Public Class ctrDisegno
                             ToolTip1.SetToolTip(ViewportLayout1, "")
                         End If
                     Else
-
+                        pLastTooltip = ""
                         ToolTip1.SetToolTip(ViewportLayout1, "")
                     End If
                     ViewportLayout1.MostraCostruzione = False
@@ -127,7 +127,7 @@ Partial Public Class ctrDisegno
                         ' angle is converted from radians to degrees.
                         Dim vLunghezza As New devDept.Geometry.Vector2D(_x - pListaPunti2(pListaPunti2.Count - 1).X, _y - pListaPunti2(pListaPunti2.Count - 1).Y)
                         postoString &= String.Format(" ; L={0} m", vLunghezza.Length.ToString("N3"))
-                        postoString &= String.Format(" ; {0}={1} m", "β", (vLunghezza.Angle * 180 / Math.PI).ToString("N2"))
+                        postoString &= String.Format(" ; {0}={1}", "β", (vLunghezza.Angle * 180 / Math.PI).ToString("N2"))
                     End If
                     If Not pSnapHor Is Nothing Then
                         Dim l As Single = 10 / ViewportLayout1.ActiveViewport.Camera.ZoomFactor
