@@ -347,7 +347,7 @@ Partial Public Class ctrDisegno
                 p = Globale.ilPonte.Poligoni(i).getPoligono(False, False, 4)
                 If p.IsInside(New WW.Math.Point2D(pp(0).X, pp(0).Y)) Then
                     For Each ent As Entity In ViewportLayout1.Entities
-                        If ent.EntityData.ToString.StartsWith("P|" + Globale.ilPonte.Poligoni(i).GUID) Then
+                        If ent.EntityData IsNot Nothing AndAlso ent.EntityData.ToString.StartsWith("P|" + Globale.ilPonte.Poligoni(i).GUID) Then
                             If Not simulato Then
                                 ent.Selected = True
                                 ViewportLayout1.Invalidate()
