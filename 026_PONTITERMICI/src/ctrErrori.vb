@@ -29,6 +29,8 @@ Public Class ctrErrori
     ''' </summary>
     Public Property Errori As List(Of String)
 
+    Private fontEtichette As Font
+
     Private Sub ListViewEx1_DoubleClick(sender As Object, e As EventArgs) Handles ListViewEx1.DoubleClick
         On Error Resume Next
 
@@ -98,7 +100,8 @@ Public Class ctrErrori
 
 
         ' One font shared by all labels.
-        Dim font As New Font("Segoe UI", 10)
+        If fontEtichette Is Nothing Then fontEtichette = New Font("Segoe UI", 10)
+        Dim font As Font = fontEtichette
 
 
         For Each txt As String In Errori
