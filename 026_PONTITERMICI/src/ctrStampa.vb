@@ -20,9 +20,8 @@ Public Class ctrStampa
 
 
     Public Sub Salva()
-        ' Errors from the dialog or the save are skipped, so callers get no sign of a failed
-        ' export.
-        On Error Resume Next
+        ' Errors from the dialog or the save reach the caller, so a failed export is reported.
+        On Error GoTo 0
         Dim nomefile As String = ""
 
         Dim diao As New SaveFileDialog
@@ -72,11 +71,10 @@ Public Class ctrStampa
     End Sub
 
     Public Sub Carica(ByVal nomefile As String)
-        On Error Resume Next
+        On Error GoTo 0
 
 
-        ' The old text is cleared before loading; since errors are skipped, a failed load leaves
-        ' an empty document, not the previous report.
+        ' The old text is cleared before loading; a failed load raises its error to the caller.
         Me.TextControl1.ResetText()
         Dim ls As New TXTextControl.LoadSettings()
         ls.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)

@@ -247,6 +247,7 @@ Partial Public Class frmMain
     Private Sub btnStampa_Salva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa_Salva.Click
         On Error Resume Next
         ctrStampa1.Salva()
+        If Err.Number <> 0 Then MsgBox(Err.Description, vbExclamation, My.Resources.Resources.Attenzione)
 
     End Sub
 
