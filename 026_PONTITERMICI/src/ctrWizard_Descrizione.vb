@@ -55,6 +55,7 @@ Public Class ctrWizard_Descrizione
             ' buttons.
             Me.txtDescrizione.Text = frm.FraseSelezionata
         End If
+        frm.Dispose()
 
     End Sub
 
