@@ -454,9 +454,9 @@ Public Class ctrWizard_Isolamento
         Me.lbl_L_Fasciatura1.Enabled = Me.Isolato And (fasciaturaIsolante1 <> 1 Or bAngolo)
         Me.lbl_L_UM_Fasciatura1.Enabled = Me.Isolato And (fasciaturaIsolante1 <> 1 Or bAngolo)
 
-        ' The second layer checkbox follows the first; the wrapping handler may disable it
-        ' afterwards.
-        Me.chkIsolamento2.Enabled = Me.Isolato
+        ' The second layer checkbox follows the first and stays disabled while the first layer has
+        ' a full or partial wrap.
+        Me.chkIsolamento2.Enabled = Me.Isolato And fasciaturaIsolante1 <= 0
         Me.cmbIsolante2.Enabled = Me.IsolatoAltro
         Me.txtLFasciatura2.Enabled = Me.IsolatoAltro
         Me.txtSIso2.Enabled = Me.IsolatoAltro
