@@ -484,7 +484,7 @@ Partial Public Class ctrWizard_Serramento
     ''' Shared handler for the "set as default" buttons. The sender tells which default to
     ''' overwrite.
     ''' </summary>
-    Private Sub cmbMaterialeTelaioSerramento_ButtonCustomClick(sender As Object, e As EventArgs) Handles cmbMaterialeTelaioSerramento.ButtonCustomClick, cmbMatSoglia.ButtonCustomClick, cmbCassonettoAria.ButtonCustomClick, cmbCassonettoMateriale.ButtonCustomClick, cmbCassonettoIsolante.ButtonCustomClick, cmbMatSogliaEst.ButtonCustomClick, cmbMatTrave.ButtonCustomClick
+    Private Sub cmbMaterialeTelaioSerramento_ButtonCustomClick(sender As Object, e As EventArgs) Handles cmbMaterialeTelaioSerramento.ButtonCustomClick, cmbMatSoglia.ButtonCustomClick, cmbCassonettoAria.ButtonCustomClick, cmbCassonettoMateriale.ButtonCustomClick, cmbCassonettoIsolante.ButtonCustomClick, cmbMatSogliaEst.ButtonCustomClick, cmbMatTrave.ButtonCustomClick, cmbMatTaglio.ButtonCustomClick
 
 
         ' If the Tag cannot be converted to an integer, idDefault stays 0 and nothing is saved.
