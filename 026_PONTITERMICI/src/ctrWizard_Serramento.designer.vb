@@ -391,8 +391,16 @@ Partial Class ctrWizard_Serramento
         Me.cmbMaterialeTelaioSerramento.BackgroundStyle.Class = "TextBoxBorder"
         Me.cmbMaterialeTelaioSerramento.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
         Me.cmbMaterialeTelaioSerramento.ButtonDropDown.Visible = True
-        Me.cmbMaterialeTelaioSerramento.Columns.Add(Me.ColumnHeader3)
-        Me.cmbMaterialeTelaioSerramento.Columns.Add(Me.ColumnHeader4)
+        Dim colMatTelaio1 As New DevComponents.AdvTree.ColumnHeader()
+        colMatTelaio1.Name = "colMatTelaio1"
+        colMatTelaio1.Text = "Column"
+        colMatTelaio1.Width.Absolute = 150
+        Dim colMatTelaio2 As New DevComponents.AdvTree.ColumnHeader()
+        colMatTelaio2.Name = "colMatTelaio2"
+        colMatTelaio2.Text = "Column"
+        colMatTelaio2.Width.Absolute = 150
+        Me.cmbMaterialeTelaioSerramento.Columns.Add(colMatTelaio1)
+        Me.cmbMaterialeTelaioSerramento.Columns.Add(colMatTelaio2)
         Me.TableLayoutPanel4.SetColumnSpan(Me.cmbMaterialeTelaioSerramento, 4)
         Me.cmbMaterialeTelaioSerramento.Dock = System.Windows.Forms.DockStyle.Left
         Me.cmbMaterialeTelaioSerramento.LicenseKey = "F962CEC7-CD8F-4911-A9E9-CAB39962FC1F"
