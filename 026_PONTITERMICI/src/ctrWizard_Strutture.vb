@@ -192,7 +192,7 @@ Public Class ctrWizard_Strutture
 
         AvviaArchivio(nomeDB, False, id, 0, False)
         RinnovaArchivio(id)
-        MostraOpache(cmbStrutturaPrimaria, cmbStrutturaPrimaria.Tag, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, cmbStrutturaPrimaria.Tag, pOpache, nonCancellare:=True)
         Me.CtrView_Opaca1.AnteprimaStruttura()
     End Sub
 
@@ -202,7 +202,7 @@ Public Class ctrWizard_Strutture
         ' the archive which structure kind to offer.
         AvviaArchivio(nomeDB, True, 0, Me.pTipo1)
         RinnovaArchivio()
-        MostraOpache(cmbStrutturaPrimaria, cmbStrutturaPrimaria.Tag, pOpache)
+        MostraOpache(cmbStrutturaPrimaria, cmbStrutturaPrimaria.Tag, pOpache, nonCancellare:=True)
         Me.CtrView_Opaca1.AnteprimaStruttura()
     End Sub
 
@@ -212,7 +212,7 @@ Public Class ctrWizard_Strutture
 
         AvviaArchivio(nomeDB, False, id, 0, False)
         RinnovaArchivio(id)
-        MostraOpache(cmbStrutturaSecondaria, cmbStrutturaSecondaria.Tag, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, cmbStrutturaSecondaria.Tag, pOpache, nonCancellare:=True)
         Me.CtrView_Opaca2.AnteprimaStruttura()
     End Sub
 
@@ -220,7 +220,7 @@ Public Class ctrWizard_Strutture
         On Error Resume Next
         AvviaArchivio(nomeDB, True, 0, Me.pTipo2)
         RinnovaArchivio()
-        MostraOpache(cmbStrutturaSecondaria, cmbStrutturaSecondaria.Tag, pOpache)
+        MostraOpache(cmbStrutturaSecondaria, cmbStrutturaSecondaria.Tag, pOpache, nonCancellare:=True)
         Me.CtrView_Opaca2.AnteprimaStruttura()
     End Sub
 
@@ -231,7 +231,7 @@ Public Class ctrWizard_Strutture
 
         AvviaArchivio(nomeDB, False, id, 0, False)
         RinnovaArchivio(id)
-        MostraOpache(cmbStrutturaTerziaria, cmbStrutturaTerziaria.Tag, pOpache)
+        MostraOpache(cmbStrutturaTerziaria, cmbStrutturaTerziaria.Tag, pOpache, nonCancellare:=True)
         Me.CtrView_Opaca3.AnteprimaStruttura()
     End Sub
 
@@ -239,7 +239,7 @@ Public Class ctrWizard_Strutture
         On Error Resume Next
         AvviaArchivio(nomeDB, True, 0, Me.pTipo3)
         RinnovaArchivio()
-        MostraOpache(cmbStrutturaTerziaria, cmbStrutturaTerziaria.Tag, pOpache)
+        MostraOpache(cmbStrutturaTerziaria, cmbStrutturaTerziaria.Tag, pOpache, nonCancellare:=True)
         Me.CtrView_Opaca3.AnteprimaStruttura()
     End Sub
 
@@ -429,6 +429,7 @@ Public Class ctrWizard_Strutture
         ' same way, and the method returns at once. The caller still reloads.
         pss = Process.Start(pi)
         pss.WaitForExit()
+        pss.Dispose()
         pss = Nothing
         pi = Nothing
 
@@ -622,10 +623,19 @@ Public Class ctrWizard_Strutture
         thicknessCell.BackColor2 = System.Drawing.Color.WhiteSmoke
         thicknessCell.TextAlignment = DevComponents.DotNetBar.eStyleTextAlignment.Far
 
-        ' When nonCancellare is True the list is emptied here. Otherwise new nodes are appended to
-        ' whatever the combo already holds, which is why the MostraOpache_* methods clear first
-        ' and can call this twice to merge two structure types into one list.
-        If nonCancellare Then dove.Nodes.Clear()
+        ' When nonCancellare is True the nodes of this structure type are taken out here, so a
+        ' rebuild does not list them twice; placeholders and other types merged in stay. Otherwise
+        ' new nodes are appended to whatever the combo already holds, which is why the
+        ' MostraOpache_* methods clear first and can call this twice to merge two structure types
+        ' into one list.
+        If nonCancellare Then
+            For Each o As Opaca In leOpache
+                If o.TipoOpaca <> quale Then Continue For
+                For i As Integer = dove.Nodes.Count - 1 To 0 Step -1
+                    If CInt(dove.Nodes(i).Tag) = o.Id Then dove.Nodes.Remove(dove.Nodes(i))
+                Next
+            Next
+        End If
 
         Dim listaNodi As New List(Of Node)
 
