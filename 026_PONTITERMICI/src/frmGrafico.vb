@@ -74,14 +74,12 @@ Public Class frmGrafico
         Dim maxx As Double = Double.MinValue
         For Each kvp As KeyValuePair(Of Double, Double) In listaEntita
             ser.Points.AddXY(kvp.Key, kvp.Value)
-            minx = Math.Min(minx, kvp.Value)
-            maxx = Math.Max(maxx, kvp.Value)
+            minx = Math.Min(minx, kvp.Key)
+            maxx = Math.Max(maxx, kvp.Key)
             ' One point per position at the same value draws the maximum allowed temperature as a
             ' flat line over the same span.
             ser1.Points.AddXY(kvp.Key, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
         Next
-        minx = Math.Min(minx, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
-        maxx = Math.Min(maxx, TERMOLOG.Archivi.Globale.ilPonte.VerificaSuperficiale.Tfrsimax)
         ' Clearing removes the designer's empty Series1, so only these two series appear in the
         ' legend.
         Chart1.Series.Clear()
