@@ -107,6 +107,7 @@ Public Class frmImportaDXF
         ' Starts at 1 to keep the header row.
         For i As Integer = 1 To gridMateriali.RowCount
             gridMateriali.Item(i, 2).Text = ""
+            gridMateriali.Item(i, 2).Tag = ""
         Next
     End Sub
 
@@ -117,6 +118,7 @@ Public Class frmImportaDXF
         If idx <= 0 Then Exit Sub
         If MsgBox(String.Format(My.Resources.Elimino_l_associazione_0_1, gridMateriali.Item(idx, 1).Text, gridMateriali.Item(idx, 2).Text), vbQuestion + vbYesNo, My.Resources.Attenzione) = vbNo Then Exit Sub
         gridMateriali.Item(idx, 2).Text = ""
+        gridMateriali.Item(idx, 2).Tag = ""
     End Sub
 
     Private Sub gridMateriali_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles gridMateriali.KeyDown
@@ -582,7 +584,7 @@ Public Class frmImportaDXF
                 If ent.Layer.Name <> codice Then Continue For
 
                 If TypeOf ent Is DxfText Then
-                    If dizionarioGiaMettiTesti.Contains(gridMateriali.Item(idxr, 1).Text) Then Continue For
+                    If dizionarioGiaMettiTesti.Contains(CType(ent, DxfText).Text) Then Continue For
                     Dim d As DxfText = CType(ent, DxfText)
 
                     If dizionarioTesti.ContainsKey(d.Text) Then Continue For
@@ -606,7 +608,7 @@ Public Class frmImportaDXF
                     dizionarioGiaMettiTesti.Add(gridMateriali.Item(idxr, 1).Text)
                     idxr += 1
                 ElseIf TypeOf ent Is DxfMText Then
-                    If dizionarioGiaMettiTesti.Contains(gridMateriali.Item(idxr, 1).Text) Then Continue For
+                    If dizionarioGiaMettiTesti.Contains(CType(ent, DxfMText).Text) Then Continue For
 
                     Dim d As DxfMText = CType(ent, DxfMText)
 
@@ -847,7 +849,10 @@ Public Class frmImportaDXF
                     idMateriale = CType(gridMateriali.Item(R, 2).Tag, Int32)
                 End If
 
-                If idMateriale = 0 Then Continue For
+                If idMateriale = 0 Then
+                    pDizionarioMateriali.Remove(gridMateriali.Item(R, 1).Text)
+                    Continue For
+                End If
                 dizionarioMateriali.Add(gridMateriali.Item(R, 1).Text, idMateriale)
                 If pDizionarioMateriali.ContainsKey(gridMateriali.Item(R, 1).Text) Then
                     pDizionarioMateriali(gridMateriali.Item(R, 1).Text) = idMateriale
