@@ -271,8 +271,10 @@ Partial Public Class frmMain
         DLG.MostraPSI = mostrapsi
         ' Returns True only when the dialog is closed with OK.
         If DLG.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            DLG.Dispose()
             Return True
         Else
+            DLG.Dispose()
             Return False
         End If
     End Function
