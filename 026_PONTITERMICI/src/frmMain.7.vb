@@ -358,6 +358,7 @@ Partial Public Class frmMain
         ' These are cleared last so the loading steps above are not counted as user edits.
         Modificato = False
         pLastModifica = getLastWriteTime()
+        Return True
     End Function
     Public Function IO_Nuovo(Optional SaltaWizard As Boolean = False) As Boolean
 
@@ -394,7 +395,10 @@ Partial Public Class frmMain
                 Application.DoEvents()
             Loop
 
+            Globale.nomeFilePontiTermici = ""
             AvviaWizard()
+            ' An existing project opened from the wizard is kept as loaded.
+            If Globale.nomeFilePontiTermici <> "" Then Return True
         End If
 
         If ctrDisegno1 IsNot Nothing Then
