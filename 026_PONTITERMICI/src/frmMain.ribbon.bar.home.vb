@@ -277,10 +277,13 @@ Partial Public Class frmMain
                     ctrDisegno1.Importa_DXF("")
                 ElseIf pop.DialogResult = Windows.Forms.DialogResult.Abort Then
                     IO_Apri("", False, "")
+                    Exit Sub
+                Else
+                    Exit Sub
                 End If
             End If
         End Using
-        ' These steps run whatever the wizard returned, even after a cancel. The display is
+        ' These steps run only when the wizard returned OK or Ignore. The display is
         ' regenerated and the form is marked as an open, unmodified project.
         If Me.ctrDisegno1 IsNot Nothing Then Me.ctrDisegno1.Stato = ctrDisegno.E_STATO.Rigenera
         Me.Modo = E_MODO.E_PROGETTO_APERTO
@@ -642,9 +645,10 @@ Partial Public Class frmMain
             ' notes have somewhere to live.
             ClGlobal.prog = New clProgetto(FolderTemp, False)
         End If
-        Dim f As New frmNote(FolderTemp)
-        f.LeRevisioni = ClGlobal.prog.Revisioni
-        f.ShowDialog()
+        Using f As New frmNote(FolderTemp)
+            f.LeRevisioni = ClGlobal.prog.Revisioni
+            f.ShowDialog()
+        End Using
         ' The project is saved after the notes dialog closes, whatever button closed it.
         ClGlobal.prog.Salva(False)
     End Sub
