@@ -74,8 +74,13 @@ Partial Public Class frmMain
                     nomeFileTL = Path.Combine(nomeFileTL, sv.txtNome.Text & ".PntX")
 
                     If File.Exists(nomeFileTL) Then
-                        If MsgBox(String.Format(My.Resources.Attenzione_esiste_già_un_ponte, Globale.ilPonte.Nome), vbYesNo + vbQuestion, My.Resources.Attenzione) = vbNo Then
+                        If MsgBox(String.Format(My.Resources.Attenzione_esiste_già_un_ponte, sv.txtNome.Text), vbYesNo + vbQuestion, My.Resources.Attenzione) = vbNo Then
                             Return False
+                        End If
+                        Dim dbfile = New PonteTermico()
+                        dbfile.RetrieveFromName(pNomeDB, sv.txtNome.Text, Nothing)
+                        If dbfile.Nome <> "" Then
+                            Globale.ilPonte.GUID = dbfile.GUID
                         End If
                     End If
                     Globale.ilPonte.Nome = sv.txtNome.Text
@@ -195,6 +200,7 @@ Partial Public Class frmMain
         If Globale.ilPonte.Immagine <> "" AndAlso IO.File.Exists(Globale.ilPonte.Immagine) Then
             Dim img = Immagini.DecodeImage(Globale.ilPonte.Immagine)
             img.Save(nomeTemp)
+            img.Dispose()
         Else
             ctrDisegno1.salvaImgThumb(nomeTemp)
         End If
