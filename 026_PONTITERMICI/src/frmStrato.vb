@@ -351,6 +351,8 @@ Public Class frmStrato
                 If d < 0.00001 Then
                     contalati += 1
                     cerca = True
+                    gridXY.Rows.RemoveRange(c, c)
+                    Exit For
                 End If
             Next
             If cerca = False Then
@@ -366,7 +368,7 @@ Public Class frmStrato
         gridXY.EndUpdate()
 
         If contalati > 0 Then
-            If gridXY.RowCount - contalati < 3 Then
+            If gridXY.RowCount < 3 Then
                 MsgBox("Attenzione, il poligono ha dei lati a lunghezza nulla e la correzione non è possibile. Ti consiglio di uscire da questa finestra ed eliminare lo strato", MsgBoxStyle.Information, My.Resources.Attenzione)
                 Return False
             End If
