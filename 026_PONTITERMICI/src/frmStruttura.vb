@@ -39,9 +39,13 @@ Public Class frmStruttura
         On Error Resume Next
 
         txtDescrizione.Text = Gruppo
+        If CType(X, Decimal) > txtX.Maximum Then txtX.Maximum = CType(X, Decimal)
         txtX.Value = CType(X, Decimal)
+        If CType(Y, Decimal) > txtY.Maximum Then txtY.Maximum = CType(Y, Decimal)
         txtY.Value = CType(Y, Decimal)
+        If CType(Angolo, Decimal) > txtAngolo.Maximum Then txtAngolo.Maximum = CType(Angolo, Decimal)
         txtAngolo.Value = CType(Angolo, Decimal)
+        If CType(L, Decimal) > txtL.Maximum Then txtL.Maximum = CType(L, Decimal)
         txtL.Value = CType(L, Decimal)
         chkRettangolare.Checked = Rettangolare
 
