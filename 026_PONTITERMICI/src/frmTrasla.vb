@@ -6,7 +6,7 @@ Public Class frmTrasla
 
     Public Property DeltaX As Double
         Get
-            Return CDbl(Me.txtDx.Text)
+            Return If(IsNumeric(Me.txtDx.Text), CDbl(Me.txtDx.Text), 0.0)
         End Get
         Set(value As Double)
             Me.txtDx.Text = value
@@ -15,7 +15,7 @@ Public Class frmTrasla
 
     Public Property DeltaY As Double
         Get
-            Return CDbl(Me.txtDy.Text)
+            Return If(IsNumeric(Me.txtDy.Text), CDbl(Me.txtDy.Text), 0.0)
         End Get
         Set(value As Double)
             Me.txtDy.Text = value
