@@ -57,6 +57,7 @@ Partial Public Class frmWizard
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Dim ofOpzioni As New frmOpzioni
         ofOpzioni.ShowDialog()
+        ofOpzioni.Dispose()
         ' Standard materials are reloaded after the options dialog closes, because the options may
         ' have changed them.
         ricaricamaterialistd()
