@@ -234,6 +234,7 @@ Partial Public Class frmWizard
 1820:        ctrWizard_Angolo1.CheckAngoloVisibile = False
 
 1830:        ctrWizard_Angolo1.CambiaPerVelux()
+            iBase = E_ARCHETIPO_PONTE_TERMICO.Pareti_Serramento_velux
 
 1840:    ElseIf btnPareteSerramentoCassonetto.Checked Then
 
@@ -313,7 +314,7 @@ Partial Public Class frmWizard
                 If iIDStruttura1 > 0 Then ctrWizard_CoperturaPiana1.Id1 = iIDStruttura1
             ' The glass choice is kept in section E_VETRO and goes to IdVetro, using the same
             ' reused variable as the cases above.
-            Case E_ARCHETIPO_PONTE_TERMICO.velux
+            Case E_ARCHETIPO_PONTE_TERMICO.Pareti_Serramento_velux
                 Call LeggiUltimeScelte(iBase, E_SEZIONE.E_VETRO, iIDStruttura1)
                 If iIDStruttura1 > 0 Then ctrWizard_Serramento1.IdVetro = iIDStruttura1
             Case E_ARCHETIPO_PONTE_TERMICO.Parete_con_serramento
