@@ -665,6 +665,7 @@ Partial Public Class frmWizard
         ' reloaded.
         f2 = System.Diagnostics.Process.Start(myProcess2)
         f2.WaitForExit()  ' modifica per attendere che davvero si chiuda per poi operare sulle liste 
+        f2.Dispose()
         f2 = Nothing
         myProcess2 = Nothing
 
