@@ -94,7 +94,7 @@ Public Class heat6
             Bt = CalcBt(nodes, elemIndex, L1(pti), L2(pti))
             BtT = devDept.Geometry.Matrix.Transpose(Bt)
             C = devDept.Geometry.Matrix.Multiply(BtT, Bt)
-            devDept.Geometry.Matrix.Multiply(Material.CoeffOfThermalExp * Area * w, C)
+            devDept.Geometry.Matrix.Multiply(Material.CoeffOfThermalExp * Math.Abs(DetJ) * w, C)
 
             Dim componentK As New Meta.Numerics.Matrices.RectangularMatrix(C)
             LocalK += componentK
@@ -141,14 +141,14 @@ Public Class heat6
         DN(0, 1) = 0
         DN(0, 2) = 4 * L1 + 4 * L2 - 3
         DN(0, 3) = 4 * L2
-        DN(0, 4) = -4 * L1
+        DN(0, 4) = -4 * L2
         DN(0, 5) = 4 - 8 * L1 - 4 * L2
         DN(1, 0) = 0
         DN(1, 1) = 4 * L2 - 1
         DN(1, 2) = 4 * L1 + 4 * L2 - 3
         DN(1, 3) = 4 * L1
         DN(1, 4) = 4 - 8 * L2 - 4 * L1
-        DN(1, 5) = -4 * L2
+        DN(1, 5) = -4 * L1
 
         ' Jacobian J = DN·[x y], built from all six nodes.
         J(0, 0) = DN(0, 0) * X1 + DN(0, 1) * X2 + DN(0, 2) * X3 + DN(0, 3) * X4 + DN(0, 4) * X5 + DN(0, 5) * X6
