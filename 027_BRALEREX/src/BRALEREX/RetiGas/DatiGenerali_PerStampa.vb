@@ -136,7 +136,7 @@ Public Class DatiGenerali_PerStampa
 
                     ' Only the first collected appliance supplies the allowed pressure drop.
                     ' Without UNI 7129 the field shows "--".
-                    If cont.gas.UNI7129 Then
+                    If cont.gas.UNI7129 AndAlso allut.Count > 0 Then
 
                         ' Select Case True takes the first branch whose test holds, so the order
                         ' of these TypeOf tests decides which cast reads a tag that matches more
