@@ -8,7 +8,7 @@ Namespace TERMOLOG.RetiGas
         Public Shared ReadOnly IMPIANTI_GAS_ROOTTAG As Object = New Object() {"tContatore", GetType(tContatore)}
         Public Shared ReadOnly IMPIANTI_GAS_EXTENDERTAG As Object = New Object() {"tProviene", GetType(tProviene), "tTpassante", GetType(tTpassante), "tCPassante", GetType(tCPassante)}
         Private Shared pMeasureUnit As MEASURE_UNIT
-        Private Shared pScale As Integer
+        Private Shared pScale As Single
         Private Shared pFolderTemp As String
         Public Enum PROJECTTYPE
             GAS
@@ -30,7 +30,7 @@ Namespace TERMOLOG.RetiGas
         End Property
 
         ''' <summary>
-        ''' Kept in an Integer, so setting 2.6 reads back as 3 and fractions are lost.
+        ''' Kept in a Single, so setting 2.6 reads back as 2.6.
         ''' </summary>
         Public Shared Property ScaleFactor As Single
             Get
