@@ -59,8 +59,8 @@ Public Class Normativa_PerStampa
         Next
     End Sub
     Public Sub Stampa()
-        On Error Resume Next
         Dim tx As New TXTextControl.TextControl
+        Try
         tx.CreateControl()
 
         CaricaFile(tx, _nomeTemplate, False)
@@ -132,7 +132,9 @@ Public Class Normativa_PerStampa
         End While
         Aggiungi_Intestazione_PieDiPagina(tx, True, "")
         SalvaDOC(tx, _nomeFileFinale)
-        tx.Dispose()
+        Finally
+            tx.Dispose()
+        End Try
     End Sub
 End Class
 End Namespace
