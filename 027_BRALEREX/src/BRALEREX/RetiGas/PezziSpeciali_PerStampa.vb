@@ -274,8 +274,12 @@ Public Class PezziSpeciali_PerStampa
                                             nomeTestobase = "Rubinetto in tratto " & DirectCast(nodo_originale.Tag, tElemento).Nome
                                     End Select
                                     K_base = px.k
-                                    filettattura = DirectCast(nodo_originale.Tag, tElemento).diaMat.Filettatura
-                                    dnBase = DirectCast(nodo_originale.Tag, tElemento).diaMat.DN
+                                    dnBase = 0
+                                    filettattura = ""
+                                    If DirectCast(nodo_originale.Tag, tElemento).diaMat IsNot Nothing Then
+                                        filettattura = DirectCast(nodo_originale.Tag, tElemento).diaMat.Filettatura
+                                        dnBase = DirectCast(nodo_originale.Tag, tElemento).diaMat.DN
+                                    End If
                                     ScriviCella_TabelleVariabili(tc, tab, r, 1, nomeTestobase)
                                     ScriviCella_TabelleVariabili(tc, tab, r, 2, dnBase.ToString & " (" & filettattura & ")")
                                     ScriviCella_TabelleVariabili(tc, tab, r, 3, Format(K_base, "0.00"))
