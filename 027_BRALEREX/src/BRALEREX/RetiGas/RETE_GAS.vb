@@ -184,7 +184,7 @@ Public MustInherit Class tElemento
         End Sub
 
         ''' <summary>
-        ''' serie and massa are not copied, so a clone of an archive entry loses them.
+        ''' Returns a copy of the archive entry, serie and massa included.
         ''' </summary>
         Public Function Clone() As Object Implements ICloneable.Clone
             Dim t As New c_diamat
@@ -197,12 +197,14 @@ Public MustInherit Class tElemento
             t.Sp = Sp
             t.Filettatura = Filettatura
             t.Nome = Nome
+            t.serie = serie
+            t.massa = massa
             Return t
         End Function
     End Class
 
     ''' <summary>
-    ''' Only the fields assigned below are carried over. Series names, diaMat, diametriPossibili,
+    ''' Only the fields assigned below are carried over. diaMat, diametriPossibili,
     ''' epsilon, vlim, Leq, the partial losses and concentrate are not copied here.
     ''' </summary>
     Public Overridable Function Clone() As Object Implements ICloneable.Clone
@@ -214,6 +216,9 @@ Public MustInherit Class tElemento
         n.Q = Me.Q
         n.k = Me.k
         n.acciaio = Me.acciaio
+        n.famAcciaio = Me.famAcciaio
+        n.famRame = Me.famRame
+        n.famPolietilene = Me.famPolietilene
         ' c_diamat is a class, so the clone shares the same d_min and d_max instances with the
         ' original. The Guid is kept too, so both match the same guid searches.
         n.d_max = Me.d_max
@@ -358,11 +363,12 @@ Public MustInherit Class tElemento
     ''' diameters the result is Nothing.
     ''' </summary>
     Public Function ScegliDiametro(d As Double) As c_diamat
-        ' A failing statement is skipped and execution goes on with the next one, so a Nothing
+        ' While clamping, a failing statement is skipped and execution goes on with the next one, so a Nothing
         ' d_min or d_max leaves d unclamped instead of throwing.
         On Error Resume Next
         If d < d_min.Di Then d = d_min.Di
         If d > d_max.Di Then d = d_max.Di
+        On Error GoTo 0
         ' The list is loaded only when missing or empty. A list assigned from outside is used as
         ' is and must already be ascending by Di.
         If diametriPossibili Is Nothing OrElse diametriPossibili.Count = 0 Then diametriPossibili = tElemento.DiametriAmmessi(Me)
@@ -533,8 +539,8 @@ Public Class tTree
     ''' a tree even when the diagram has cycles or two paths to one shape.
     ''' </summary>
     Private Function CreateNode(ByVal Shape As Nevron.Diagram.NShape, ByVal Shapes As Dictionary(Of Nevron.Diagram.NShape, List(Of Nevron.Diagram.NShape))) As tNodo
-        On Error Resume Next
-        Dim lChild As List(Of Nevron.Diagram.NShape) = Shapes.Item(Shape)
+        Dim lChild As List(Of Nevron.Diagram.NShape) = Nothing
+        If Not Shapes.TryGetValue(Shape, lChild) Then lChild = New List(Of Nevron.Diagram.NShape)
         Shapes.Remove(Shape)
         Dim Nodo As tNodo = Tools.ShapeToNodo(Shape)
         lHit.Add(Shape)
@@ -562,8 +568,8 @@ Public Class tTree
         Return n
     End Function
     Private Function FindNode(ByVal Shape As Nevron.Diagram.NShape, ByVal Nodo As tNodo) As tNodo
-        ' Childs is read without an IsLast check, so every node walked here must still have its
-        ' list.
+        ' A node marked with SetLast has no children to search.
+        If Nodo.IsLast Then Return Nothing
         For Each n As tNodo In Nodo.Childs
             If n.Elemento.Shape.Equals(Shape) Then Return n
             Dim nn As tNodo = FindNode(Shape, n)
@@ -573,6 +579,7 @@ Public Class tTree
     End Function
     ''' <summary> Trova e ritorna il Nodo </summary>
     Private Function FindNodeGUID(ByVal guid As String, ByVal Nodo As tNodo) As tNodo
+        If Nodo.IsLast Then Return Nothing
         For Each n As tNodo In Nodo.Childs
             If n.Elemento.Guid = guid Then Return n
             Dim nn As tNodo = FindNodeGUID(guid, n)
