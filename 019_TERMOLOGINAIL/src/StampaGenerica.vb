@@ -31,8 +31,9 @@ Module StampaGenerica
             ' sections. If the first entry is Nothing, the second file is appended to whatever the
             ' control already holds.
             If i = 0 Then
-                ' The page break after the first file is added only when more files follow.
-                CaricaFile_conSEZIONI(txText, nomefile, LandscapeOrizzontale(i), IIf(nomiFilesInput.Count > 1, True, False))
+                ' No page break follows a file: each later file starts its own section on a new
+                ' page.
+                CaricaFile_conSEZIONI(txText, nomefile, LandscapeOrizzontale(i), False)
             Else
                 Dim ultimo As Boolean = (i = nomiFilesInput.Count - 1)
                 AccodaFile_conSEZIONI(txText, nomefile, LandscapeOrizzontale(i), ultimo)
@@ -62,8 +63,6 @@ Module StampaGenerica
         Dim ls As New LoadSettings()
         ls.ApplicationFieldFormat = ApplicationFieldFormat.FieldValues
 
-        txText.Sections(0).Format.Landscape = orizzontale
-
 
         ' Only .docx is read as WordprocessingML. Any other extension, .doc included, is read as
         ' RTF.
@@ -72,6 +71,8 @@ Module StampaGenerica
         Else
             txText.Load(nomeFile, StreamType.RichTextFormat, ls)
         End If
+        ' The orientation is set on the loaded document's first section (numbered from 1).
+        txText.Sections(1).Format.Landscape = orizzontale
 
         txText.Selection.Start = txText.Text.Length
 

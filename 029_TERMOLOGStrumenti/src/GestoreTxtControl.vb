@@ -114,13 +114,6 @@ Public Class GestoreTxtControl
         ' by every loader below.
         loadsettings.ApplicationFieldFormat = ApplicationFieldFormat.MergeField
 
-        'seleziono la sezione 0
-        If IsNothing(txText.Sections(0)) = False Then
-
-            txText.Sections(0).Format.Landscape = orizzontale
-
-        End If
-
         ' Only the .docx suffix selects WordprocessingML. Every other name, .rtf included, is read
         ' as binary Word.
         If nomeFile.ToLower.EndsWith(".docx") Then
@@ -129,6 +122,9 @@ Public Class GestoreTxtControl
         Else
             txText.Load(nomeFile, TXTextControl.StreamType.MSWord, loadsettings)
         End If
+
+        ' The orientation is set on the loaded document's first section (numbered from 1).
+        If IsNothing(txText.Sections(1)) = False Then txText.Sections(1).Format.Landscape = orizzontale
 
         ' The caret is left at the end so later appends and page breaks go after the loaded text.
         txText.Selection.Start = txText.Text.Length

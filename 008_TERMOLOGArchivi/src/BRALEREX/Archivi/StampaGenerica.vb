@@ -200,10 +200,9 @@ Public Module StampaGenerica
         Dim settings As New LoadSettings
         settings.ApplicationFieldFormat = ApplicationFieldFormat.UseFieldCodes
 
-        ' Orientation is set before loading, so the first file's pages take it.
-        If txText.Sections(0) IsNot Nothing Then txText.Sections(0).Format.Landscape = orizzontale
-
         txText.Selection.Load(nomeFile, GetStreamType(nomeFile), settings)
+        ' The orientation is set on the loaded document's first section (numbered from 1).
+        If txText.Sections(1) IsNot Nothing Then txText.Sections(1).Format.Landscape = orizzontale
         txText.Selection.Start = txText.Text.Length
         If AggiungiInterruzionePagina Then
             InterruzionePagina(txText)
@@ -293,8 +292,9 @@ Public Module StampaGenerica
             ' A missing or short orientation list means portrait for the files without an entry.
             If LandscapeOrizzontale IsNot Nothing AndAlso LandscapeOrizzontale.Count > c Then orizzontale = LandscapeOrizzontale(c)
             If c = 0 Then
-                ' The first file gets a page break only when more files follow.
-                CaricaFile_conSEZIONI(txText, nomeFile, orizzontale, IIf(nomiFilesInput.Count > 1, True, False))
+                ' No page break follows a file: each later file starts its own section on a new
+                ' page.
+                CaricaFile_conSEZIONI(txText, nomeFile, orizzontale, False)
             Else
                 AccodaFile_conSEZIONI(txText, nomeFile, orizzontale)
             End If

@@ -47,9 +47,9 @@ Module StampaGenerica
             If item Is Nothing = True Then Continue For
             If numFile = 0 Then
 
-                ' A page break follows the first file only when more files are expected. With
-                ' three files, files 0 and 1 get a break and file 2 does not.
-                CaricaFile_conSEZIONI(txText, item, LandscapeOrizzontale(numFile), IIf(nomiFilesInput.Count > 1, True, False))
+                ' No page break follows a file: each later file starts its own section on a new
+                ' page.
+                CaricaFile_conSEZIONI(txText, item, LandscapeOrizzontale(numFile), False)
             Else
 
                 Dim ultimoFile As Boolean = IIf(numFile = nomiFilesInput.Count - 1, True, False)
@@ -85,9 +85,6 @@ Module StampaGenerica
         Dim loadSettings As New TXTextControl.LoadSettings
         loadSettings.ApplicationFieldFormat = TXTextControl.ApplicationFieldFormat.MSWord
 
-        ' The orientation is set on the current first section before the file is loaded.
-        If txText.Sections.Item(0) Is Nothing = False Then txText.Sections.Item(0).Format.Landscape = orizzontale
-
         ' The extension check ignores case. Any name not ending in .docx is read as the control's
         ' internal Unicode format.
         If nomeFile.ToLower.EndsWith(".docx") = True Then
@@ -95,6 +92,8 @@ Module StampaGenerica
         Else
             txText.Load(nomeFile, TXTextControl.StreamType.InternalUnicodeFormat, loadSettings)
         End If
+        ' The orientation is set on the loaded document's first section (numbered from 1).
+        If txText.Sections.Item(1) Is Nothing = False Then txText.Sections.Item(1).Format.Landscape = orizzontale
 
         txText.Selection.Start = txText.Text.Length
         If AggiungiInterruzionePagina = True Then InterruzionePagina(txText)
@@ -146,7 +145,7 @@ Module StampaGenerica
         End If
 
         txText.Selection.Start = txText.Text.Length
-        If ultimoFile = False Then InterruzionePagina(txText)
+        ' The next file starts its own section on a new page, so no page break is added here.
 
     End Sub
 

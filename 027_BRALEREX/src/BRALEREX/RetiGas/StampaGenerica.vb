@@ -31,11 +31,10 @@ Public Module StampaGenerica
             ' existing content instead of replacing it.
             If nomeFile Is Nothing Then Continue For
             If x = 0 Then
-                ' The first file gets a trailing page break only when more files follow.
-                CaricaFile_conSEZIONI(txText, nomeFile, LandscapeOrizzontale.Item(x), IIf(nomiFilesInput.Count > 1, True, False))
+                ' No page break follows a file: each later file starts its own section on a new
+                ' page.
+                CaricaFile_conSEZIONI(txText, nomeFile, LandscapeOrizzontale.Item(x), False)
             Else
-                ' The last file gets no trailing page break, so the document does not end on an
-                ' empty page.
                 Dim ultimoFile As Boolean = (x = nomiFilesInput.Count - 1)
                 AccodaFile_conSEZIONI(txText, nomeFile, LandscapeOrizzontale.Item(x), ultimoFile)
             End If
@@ -99,6 +98,7 @@ Public Module StampaGenerica
         Next
         txText.Selection.Start = 0
         SalvaDOC(txText, nomeFileWordFinale)
+        txText.Dispose()
     End Sub
 
     Public Sub ApriFile(ByVal nomeFilefinale As String)
@@ -132,7 +132,6 @@ Public Module StampaGenerica
         ' Word merge fields are loaded as merge fields so the document stays usable for mail
         ' merge.
         sett.ApplicationFieldFormat = TXTextControl.ApplicationFieldFormat.MergefieldFormat
-        If txText.Sections.Item(0) IsNot Nothing Then txText.Sections.Item(0).Format.Landscape = orizzontale
         ' Only a .docx extension selects WordprocessingML; every other extension, .rtf included,
         ' is read as binary Word format.
         If nomeFile.ToLower.EndsWith(".docx") Then
@@ -140,6 +139,7 @@ Public Module StampaGenerica
         Else
             txText.Load(nomeFile, TXTextControl.StreamType.MSWord, sett)
         End If
+        If txText.Sections.Item(1) IsNot Nothing Then txText.Sections.Item(1).Format.Landscape = orizzontale
         txText.Selection.Start = txText.Text.Length
         If AggiungiInterruzionePagina Then InterruzionePagina(txText)
     End Sub
@@ -176,7 +176,7 @@ Public Module StampaGenerica
             txText.Selection.Load(nomeFile, TXTextControl.StreamType.MSWord, sett)
         End If
         txText.Selection.Start = txText.Text.Length
-        If Not ultimoFile Then InterruzionePagina(txText)
+        ' The next file starts its own section on a new page, so no page break is added here.
     End Sub
     Public Sub AccodaFileConInterruzionePagina(ByVal txText As TXTextControl.TextControl, ByVal nomeFile As String, ByVal ultimoFile As Boolean)
         On Error Resume Next
@@ -246,7 +246,14 @@ Public Module StampaGenerica
         Dim sett As New LoadSettings
         sett.LoadImages = True
 
+        Err.Clear()
         txText.Load(nomefileDOC, StreamType.MSWord, sett)
+        If Err.Number <> 0 Then
+            Dim errore As Exception = Err.GetException()
+            If texControlIniziale Then txText.Dispose()
+            On Error GoTo 0
+            Throw errore
+        End If
         ' Load fills sett with the page size and margins of the loaded document, and these are
         ' copied to the control so the output keeps that layout.
         txText.PageSize = sett.PageSize
