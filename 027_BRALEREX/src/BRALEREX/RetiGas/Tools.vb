@@ -81,7 +81,7 @@ Public Class Tools
     Public Shared Sub DeserializeLayerElements(ByVal Layer As Nevron.Diagram.NLayer)
         For Each nd As Nevron.Dom.INNode In Layer.Children(Nothing)
             Dim sh As Nevron.Diagram.NShape = TryCast(nd, Nevron.Diagram.NShape)
-            If sh IsNot Nothing AndAlso (sh.Tag.GetType() Is GetType(System.String)) Then
+            If sh IsNot Nothing AndAlso sh.Tag IsNot Nothing AndAlso (sh.Tag.GetType() Is GetType(System.String)) Then
                 If IsGuid(sh.Tag.ToString) Then
                     Dim g As New Guid(sh.Tag.ToString)
                     ' Guid.ToString gives 36 characters, which is 72 UTF-16 bytes and 96 Base64
@@ -99,6 +99,7 @@ Public Class Tools
                     ' If no file matched, nfile is still empty and the StreamReader constructor
                     ' throws.
                     stream = New System.IO.StreamReader(nfile)
+                    Try
 
                     nfile = System.Text.Encoding.Unicode.GetString(System.Convert.FromBase64String(System.IO.Path.GetFileNameWithoutExtension(nfile)))
                     ' The part after "|" is the type name written by SerializeLayerElements.
@@ -113,13 +114,15 @@ Public Class Tools
                     sh.Tag = elemento
                     ' The shape was cleared before saving, so it is reattached here.
                     elemento.Shape = sh
-                    stream.Close()
+                    Finally
+                        stream.Close()
+                    End Try
                 End If
             End If
         Next
     End Sub
     ''' <summary>
-    ''' After this call, each element's Tag holds its GUID and the element data lives only in the
+    ''' After this call, each saved element's Tag holds its GUID and the element data lives only in the
     ''' .el file that DeserializeLayerElements reads back.
     ''' </summary>
     Public Shared Sub SerializeLayerElements(ByVal Layer As Nevron.Diagram.NLayer)
@@ -136,15 +139,19 @@ Public Class Tools
 
                 Dim stream As New System.IO.StreamWriter(System.IO.Path.Combine(Definitions.FolderTemp, elFilename & ".el"))
                 Dim serializer As New XmlSerializer(e.GetType)
+                Dim saved As Boolean = False
                 Try
                     serializer.Serialize(stream, e)
+                    saved = True
                 Catch
-                    ' On failure the Tag has already been replaced and a partial file may remain,
-                    ' so the later restore may fail for that shape.
+                    ' On failure the element is put back on the shape and the partial file is removed.
+                    sh.Tag = e
+                    e.Shape = sh
                     MsgBox("Errore durante il salvataggio di un elemento")
                 End Try
                 stream.Flush()
                 stream.Close()
+                If Not saved Then System.IO.File.Delete(System.IO.Path.Combine(Definitions.FolderTemp, elFilename & ".el"))
             End If
         Next
 
