@@ -46,8 +46,8 @@ Public Class copertina_PerStampa
     End Sub
 
     Public Sub Stampa()
-        On Error Resume Next
         Dim tx As New TXTextControl.TextControl
+        Try
         tx.CreateControl()
 
         CaricaFile(tx, _nomeTemplate, False)
@@ -106,7 +106,9 @@ Public Class copertina_PerStampa
         ' Header and footer are added after all fields are filled and before saving.
         Aggiungi_Intestazione_PieDiPagina(tx, True, "")
         SalvaDOC(tx, _nomeFileFinale)
-        tx.Dispose()
+        Finally
+            tx.Dispose()
+        End Try
     End Sub
 End Class
 End Namespace
