@@ -13,6 +13,8 @@ Public Class frmOpzioniImportazione
     Inherits RensaTra.LogicalForm
 
     Private model As DxfModel
+    Private pOrigScaleFactor As Single = Definitions.ScaleFactor
+    Private pOrigMeasureUnit As Definitions.MEASURE_UNIT = Definitions.MeasureUnit
     Private pColor As Color
     Private pFilePath As String
 
@@ -83,6 +85,8 @@ Public Class frmOpzioniImportazione
     End Sub
 
     Private Sub bttAnnullaClick(sender As Object, e As EventArgs) Handles bttAnnulla.Click
+        Definitions.ScaleFactor = pOrigScaleFactor
+        Definitions.MeasureUnit = pOrigMeasureUnit
         DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
@@ -152,7 +156,7 @@ Public Class frmOpzioniImportazione
     End Sub
 
     Private Sub txbScala_KeyPress1(sender As Object, e As KeyPressEventArgs) Handles txbScala.KeyPress
-        If Not IsNumeric(e.KeyChar) Then e.Handled = True
+        If Not IsNumeric(e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then e.Handled = True
     End Sub
     Private Sub txbScala_TextChanged(sender As Object, e As EventArgs) Handles txbScala.TextChanged
         If Me.txbScala.Text <> "" Then
@@ -208,13 +212,15 @@ Public Class frmOpzioniImportazione
         rootLayersNode.Tag = "rootNode"
         rootLayersNode.ShowPlusMinus = False
 
-        For Each layer As DxfLayer In model.Layers
-            Dim newNode As New TreeNodeAdv
-            newNode.CheckState = CheckState.Checked
-            newNode.Text = layer.Name
-            newNode.Tag = layer
-            rootLayersNode.Nodes.Add(newNode)
-        Next
+        If model IsNot Nothing Then
+            For Each layer As DxfLayer In model.Layers
+                Dim newNode As New TreeNodeAdv
+                newNode.CheckState = CheckState.Checked
+                newNode.Text = layer.Name
+                newNode.Tag = layer
+                rootLayersNode.Nodes.Add(newNode)
+            Next
+        End If
 
         rootLayersNode.Expand()
         trvLayers.Nodes.Add(rootLayersNode)
