@@ -33,6 +33,12 @@ Public Class frmWizard
             Exit Sub
         End If
 
+        ' Without a diameter range, the dialog stays open and nothing is saved.
+        If cmbDiamMax.SelectedIndex = -1 Or cmbDiamMin.SelectedIndex = -1 Then
+            MsgBox("Nessun diametro disponibile per i materiali selezionati")
+            Exit Sub
+        End If
+
         'imposto i default 
         Tools.DefaultTubo.acciaio = chkAcciaio.Checked
         Tools.DefaultTubo.rame = chkRame.Checked
@@ -111,6 +117,7 @@ Public Class frmWizard
         chkAcciaio.Checked = DefaultTubo.acciaio
         chkRame.Checked = DefaultTubo.rame
         chkPVC.Checked = DefaultTubo.polietilene
+        chktubiUsati.Checked = DefaultTubo.tuboUsato
 
         RiempiCombo()
 
@@ -196,7 +203,9 @@ Public Class frmWizard
             cmbgas.Items.Add(delg.Item("Nome"))
         Next
 
-        cmbgas.SelectedIndex = 0
+        If cmbgas.Items.Count > 0 Then
+            cmbgas.SelectedIndex = 0
+        End If
 
     End Sub
 
