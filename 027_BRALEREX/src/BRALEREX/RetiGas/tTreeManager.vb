@@ -149,10 +149,9 @@ Namespace TERMOLOG.RetiGas
                                 Dim TChild As tTree = dTrees(_n.ChildGUID)
 
                                 t0.FindNode(_n.Shape).AddChild(TChild.GetRoot)
-                                ' The merged tree is stored again under its root shape's UniqueId.
-                                ' When that differs from the key it was found under, both keys
-                                ' hold it.
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                ' The merged tree is stored again under its root shape's UniqueId
+                                ' only when that key is already in use, so no second key holds it.
+                                If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
                                 dTrees.Remove(_n.ChildGUID)
 
                                 ' Leaves both the For Each and the inner loop; the outer loop then
@@ -168,7 +167,7 @@ Namespace TERMOLOG.RetiGas
                                 Dim TChild As tTree = dTrees(_n.ChildGUID)
 
                                 t0.FindNode(_n.Shape).AddChild(TChild.GetRoot)
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
                                 dTrees.Remove(_n.ChildGUID)
 
                                 GoTo STPCICLO
@@ -182,7 +181,7 @@ Namespace TERMOLOG.RetiGas
                                 Dim TChild As tTree = dTrees(_n.ChildGUID)
 
                                 t0.FindNode(_n.Shape).AddChild(TChild.GetRoot)
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
                                 dTrees.Remove(_n.ChildGUID)
 
                                 GoTo STPCICLO
@@ -196,7 +195,7 @@ Namespace TERMOLOG.RetiGas
                                 Dim TChild As tTree = dTrees(_n.ChildGUID)
 
                                 t0.FindNode(_n.Shape).AddChild(TChild.GetRoot)
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
                                 dTrees.Remove(_n.ChildGUID)
 
                                 GoTo STPCICLO
@@ -243,7 +242,7 @@ STPCICLO:
 
                                 If t0 IsNot Nothing Then
                                     t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
-                                    dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                    If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
                                     dTrees.Remove(_n.Guid)
 
                                     GoTo STPCICLO
@@ -257,11 +256,13 @@ STPCICLO:
                                 Dim t0 As tTree = FindTreeFromGUID(_n.ParentGuid)
                                 Dim TChild As tTree = dTrees(_n.Guid)
 
-                                t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
-                                dTrees.Remove(_n.Guid)
+                                If t0 IsNot Nothing Then
+                                    t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
+                                    If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                    dTrees.Remove(_n.Guid)
 
-                                GoTo STPCICLO
+                                    GoTo STPCICLO
+                                End If
                             End If
                         End If
 
@@ -271,11 +272,13 @@ STPCICLO:
                                 Dim t0 As tTree = FindTreeFromGUID(_n.ParentGuid)
                                 Dim TChild As tTree = dTrees(_n.Guid)
 
-                                t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
-                                dTrees.Remove(_n.Guid)
+                                If t0 IsNot Nothing Then
+                                    t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
+                                    If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                    dTrees.Remove(_n.Guid)
 
-                                GoTo STPCICLO
+                                    GoTo STPCICLO
+                                End If
                             End If
                         End If
 
@@ -285,11 +288,13 @@ STPCICLO:
                                 Dim t0 As tTree = FindTreeFromGUID(_n.ParentGuid)
                                 Dim TChild As tTree = dTrees(_n.Guid)
 
-                                t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
-                                dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
-                                dTrees.Remove(_n.Guid)
+                                If t0 IsNot Nothing Then
+                                    t0.FindNodeGUID(_n.ParentGuid).AddChild(TChild.GetRoot)
+                                    If dTrees.ContainsKey(t0.GetRoot.Elemento.Shape.UniqueId.ToString) Then dTrees(t0.GetRoot.Elemento.Shape.UniqueId.ToString) = t0
+                                    dTrees.Remove(_n.Guid)
 
-                                GoTo STPCICLO
+                                    GoTo STPCICLO
+                                End If
                             End If
                         End If
                     Next
