@@ -41,9 +41,9 @@ Namespace My
     Friend Module MySettingsProperty
 
         <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
-        Friend ReadOnly Property Settings() As Global.My.MySettings
+        Friend ReadOnly Property Settings() As MySettings
             Get
-                Return Global.My.MySettings.Default
+                Return MySettings.Default
             End Get
         End Property
     End Module
