@@ -288,7 +288,7 @@ Public MustInherit Class tExtender
     Public Sub New(ByVal Shape As NShape, Optional ByVal defaulttubo As tTubo = Nothing)
         MyBase.New(Shape, CType(defaulttubo, tElemento))
     End Sub
-    Public Function Clone() As Object Implements System.ICloneable.Clone
+    Public Overrides Function Clone() As Object Implements System.ICloneable.Clone
         ' The identifiers and Quota are copied after the base copy, so the clone links the same
         ' parent and child.
         Dim S As tExtender = CType(MyBase.Clone, tExtender)
@@ -322,7 +322,7 @@ Public Class tPassante
     Public Sub New(ByVal Shape As NShape, Optional ByVal defaulttubo As tTubo = Nothing)
         MyBase.New(Shape, defaulttubo)
     End Sub
-    Public Overloads Function Clone() As Object
+    Public Overrides Function Clone() As Object
         Dim S As tPassante = CType(MyBase.Clone, tPassante)
         S.Lunghezza = Lunghezza
         S.dZ = dZ
@@ -342,7 +342,7 @@ Public Class tCPassante
     Public Sub New(ByVal Shape As NShape, Optional ByVal defaulttubo As tTubo = Nothing)
         MyBase.New(Shape, defaulttubo)
     End Sub
-    Public Overloads Function Clone() As Object
+    Public Overrides Function Clone() As Object
         Dim S As tCPassante = CType(MyBase.Clone, tCPassante)
         S.Lunghezza = Lunghezza
         S.dZ = dZ
@@ -374,7 +374,7 @@ Public Class tTpassante
     Public Sub New(ByVal Shape As NShape, Optional ByVal defaulttubo As tTubo = Nothing)
         MyBase.New(Shape, defaulttubo)
     End Sub
-    Public Overloads Function Clone() As Object
+    Public Overrides Function Clone() As Object
         Dim S As tTpassante = CType(MyBase.Clone, tTpassante)
         S.Lunghezza = Lunghezza
         S.dZ = dZ
@@ -395,7 +395,7 @@ Public Class tVerso
     Public Sub New(ByVal Shape As NShape, Optional ByVal defaulttubo As tTubo = Nothing)
         MyBase.New(Shape, defaulttubo)
     End Sub
-    Public Overloads Function Clone() As Object Implements ICloneable.Clone
+    Public Overrides Function Clone() As Object Implements ICloneable.Clone
         Dim S As tVerso = CType(MyBase.Clone, tVerso)
         S.Lunghezza = Lunghezza
         S.dZ = dZ
