@@ -303,9 +303,9 @@ Public Class Relazione11528_PerStampa
                         Else
                             StampaGenerica.ScriviCella_TabelleVariabili(TX, table, row, 12, "NO")
                         End If
-                        StampaGenerica.ScriviCella_TabelleVariabili(TX, table, row, 13, IIf(lunghtubo >= 0, Format(dPd, "0.000"), "--"))
+                        StampaGenerica.ScriviCella_TabelleVariabili(TX, table, row, 13, IIf(lunghtubo > 0, Format(dPd, "0.000"), "--"))
                         StampaGenerica.ScriviCella_TabelleVariabili(TX, table, row, 14, IIf(lunghtubo = 0, Format(dPld, "0.000"), "--"))
-                        StampaGenerica.ScriviCella_TabelleVariabili(TX, table, row, 15, IIf(lunghtubo >= 0, Format(dPh, "0.000"), "--"))
+                        StampaGenerica.ScriviCella_TabelleVariabili(TX, table, row, 15, IIf(lunghtubo > 0, Format(dPh, "0.000"), "--"))
                         row += 1
 
                         If CType(_tv.Item(index_tv).Tag, tElemento).concentrate IsNot Nothing Then
@@ -378,7 +378,7 @@ Public Class Relazione11528_PerStampa
 
 
                         Case TypeOf _tv.Last.Tag Is tUtilizzatore
-                            potutilizz = CType(_tv.Last.Tag, tUtilizzatore).minPres
+                            potutilizz = CType(_tv.Last.Tag, tUtilizzatore).potenza_utilizzatore
                             pres_min = CType(_tv.Last.Tag, tUtilizzatore).minPres
                             pres_max = CType(_tv.Last.Tag, tUtilizzatore).P1
 
