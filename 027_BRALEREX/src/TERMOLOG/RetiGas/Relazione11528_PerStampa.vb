@@ -124,9 +124,8 @@ Public Class Relazione11528_PerStampa
     End Function
     Public Sub Stampa()
 
-        ' Errors are skipped line by line here too, so a failing cell or field leaves the report
-        ' incomplete but it is still saved.
-        On Error Resume Next
+        ' Any failing statement stops the report and the error goes to the caller, so an
+        ' incomplete report is not saved.
 
         Dim TX As New TXTextControl.TextControl
         TX.CreateControl()

@@ -41,9 +41,9 @@ Public Class Relazione7129_PerStampa
     End Sub
 
     Sub Stampa()
-        ' Any failing statement is skipped and the next one runs, so an error does not stop the
-        ' report from being saved.
-        On Error Resume Next
+        ' Any failing statement stops the report and the error goes to the caller, so an
+        ' incomplete report is not saved.
+        On Error GoTo 0
         Dim tx As New TXTextControl.TextControl
         tx.CreateControl()
         CaricaFile(tx, _nomeTemplate, False)

@@ -287,8 +287,12 @@ Partial Public Class frmMAIN
     End Sub
 
     Private Sub btnRelazione_Click(sender As Object, e As EventArgs) Handles btnRelazione.Click
-        Dim nome As String = Relazione(CartellaNuova())
-        If File.Exists(nome) Then ApriFile(nome)
+        Try
+            Dim nome As String = Relazione(CartellaNuova())
+            If File.Exists(nome) Then ApriFile(nome)
+        Catch ex As Exception
+            MsgBox("Relazione non completata: " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 End Class
 End Namespace
