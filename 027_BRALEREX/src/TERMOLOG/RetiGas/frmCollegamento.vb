@@ -23,8 +23,8 @@ Public Class frmCollegamento
             ' indexes map one-to-one onto it only while both use DiametriAmmessi in the same
             ' order.
             _verso.diametriPossibili = tElemento.DiametriAmmessi(_verso)
-            _verso.d_max = _verso.diametriPossibili.Item(cmbDiamMax.SelectedIndex)
-            _verso.d_min = _verso.diametriPossibili.Item(cmbDiamMin.SelectedIndex)
+            If cmbDiamMax.SelectedIndex >= 0 Then _verso.d_max = _verso.diametriPossibili.Item(cmbDiamMax.SelectedIndex)
+            If cmbDiamMin.SelectedIndex >= 0 Then _verso.d_min = _verso.diametriPossibili.Item(cmbDiamMin.SelectedIndex)
 
 
         End With
