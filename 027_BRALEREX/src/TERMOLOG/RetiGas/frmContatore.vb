@@ -10,7 +10,6 @@ Public Class frmContatore
         ' If a field fails to convert, only that line is skipped: the old value stays and the
         ' dialog still closes with OK.
         On Error Resume Next
-        CType(_contatore, tContatore).pressioneErogazione = txtVmax.Text
         CType(_contatore, tContatore).pressioneErogazione = txtPressione.Text
         CType(_contatore, tContatore).P2 = CType(_contatore, tContatore).pressioneErogazione
         CType(_contatore, tContatore).vlim = txtVmax.Text
@@ -18,20 +17,22 @@ Public Class frmContatore
 
         ' The combo items were added in the same order as argas.Rows, so the selected index points
         ' to the matching archive row.
-        Dim rowgas As DataRow = argas.Rows(cmbGas.SelectedIndex)
+        If cmbGas.SelectedIndex >= 0 Then
+            Dim rowgas As DataRow = argas.Rows(cmbGas.SelectedIndex)
 
-        Dim ngas1 As New c_gas
-        With ngas1
-            ' The archive value is scaled by 1e-6, e.g. 15 becomes 0.000015.
-            .nu = rowgas("Viscosita") * 0.000001
-            .Hi = rowgas("PotCalorificoInf")
-            .Hs = rowgas("PotCalorificoSup")
-            .ro = rowgas("Massa")
-            .famiglia = rowgas("Famiglia")
-            .nome = rowgas("Nome")
-        End With
-        CType(_contatore, tContatore).gas = ngas1
-        DefaultGas = ngas1.Clone
+            Dim ngas1 As New c_gas
+            With ngas1
+                ' The archive value is scaled by 1e-6, e.g. 15 becomes 0.000015.
+                .nu = rowgas("Viscosita") * 0.000001
+                .Hi = rowgas("PotCalorificoInf")
+                .Hs = rowgas("PotCalorificoSup")
+                .ro = rowgas("Massa")
+                .famiglia = rowgas("Famiglia")
+                .nome = rowgas("Nome")
+            End With
+            CType(_contatore, tContatore).gas = ngas1
+            DefaultGas = ngas1.Clone
+        End If
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
