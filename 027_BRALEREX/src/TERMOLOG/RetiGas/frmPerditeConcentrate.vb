@@ -80,6 +80,7 @@ Public Class frmPerditeConcentrate
         items.Add("Curva o gomito")
         items.Add("Rubinetto/valvola")
         items.Add("Presa di pressione")
+        items.Add("Restringimento di sezione")
         'k
         GridPerdite(0, 3).Text = "k"
         GridPerdite.ColStyles(3).HorizontalAlignment = GridHorizontalAlignment.Left
@@ -135,7 +136,7 @@ Public Class frmPerditeConcentrate
             ' default object.
             If GridPerdite(e.RowIndex, 5).Tag Is Nothing Then
                 'carico l'ultimo inserito
-                If e.RowIndex > 1 Then
+                If e.RowIndex > 1 AndAlso GridPerdite(e.RowIndex - 1, 5).Tag IsNot Nothing Then
                     GridPerdite(e.RowIndex, 5).Tag = DirectCast(GridPerdite(e.RowIndex - 1, 5).Tag, cl_concentrata).Clone
                 Else
                     Dim primaconc As New cl_concentrata
@@ -157,7 +158,7 @@ Public Class frmPerditeConcentrate
                     End If
                 Case "Rubinetto/valvola"
 
-                    Dim conc As cl_concentrata = CType(GridPerdite(e.RowIndex, 5).Tag, cl_concentrata)
+                    Dim conc As cl_concentrata = CType(CType(GridPerdite(e.RowIndex, 5).Tag, cl_concentrata).Clone, cl_concentrata)
                     ' Valves and pressure taps have no detail dialog. Only the type is set, and k
                     ' is shown as the object already holds it.
                     conc.tipo = cl_concentrata.E_Tipo.rubinetto
@@ -165,7 +166,7 @@ Public Class frmPerditeConcentrate
                     GridPerdite(e.RowIndex, 3).CellValue = conc.k
 
                 Case "Presa di pressione"
-                    Dim conc As cl_concentrata = CType(GridPerdite(e.RowIndex, 5).Tag, cl_concentrata)
+                    Dim conc As cl_concentrata = CType(CType(GridPerdite(e.RowIndex, 5).Tag, cl_concentrata).Clone, cl_concentrata)
                     conc.tipo = cl_concentrata.E_Tipo.presa
                     GridPerdite(e.RowIndex, 5).Tag = conc
                     GridPerdite(e.RowIndex, 3).CellValue = conc.k
@@ -198,6 +199,12 @@ Public Class frmPerditeConcentrate
     End Function
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
+        For i As Integer = 1 To GridPerdite.RowCount
+            If GridPerdite(i, 5).Tag IsNot Nothing AndAlso Not IsNumeric(GridPerdite(i, 1).CellValue) Then
+                MsgBox("Numero elementi non valido alla riga " & i)
+                Exit Sub
+            End If
+        Next
         ' The collection is the same instance passed to the constructor, so the caller sees the
         ' rewritten list. Cancel leaves it unchanged.
         concentrate.Clear()
