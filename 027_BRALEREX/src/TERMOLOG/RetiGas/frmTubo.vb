@@ -8,12 +8,18 @@ Public Class frmTubo : Inherits LogicalForm
     Public _tubo As tTubo
     Private inizializzato As Boolean = False
     Private defaultconc As cl_concentrata
+    Private origAcciaio, origRame, origPolietilene As Boolean
+    Private origFamAcciaio, origFamRame, origFamPolietilene As String
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        ' Any statement that fails here is skipped and the next one runs. A text that does not
-        ' convert leaves the old value in _tubo, and the dialog still closes with OK.
-        On Error Resume Next
+        ' The numeric texts and both diameter choices are checked before any field of _tubo is
+        ' written; the dialog closes with OK only after all of them are saved.
         If Not chkAcciaio.Checked And Not chkPVC.Checked And Not chkRame.Checked Then
             MsgBox("Seleziona almeno un materiale")
+            Exit Sub
+        End If
+        If (Not chkAutoLen.Checked AndAlso Not IsNumeric(txtLunghezza.Text)) OrElse Not IsNumeric(txtdZ.Text) OrElse Not IsNumeric(txtK.Text) _
+            OrElse cmbDiamMax.SelectedIndex < 0 OrElse cmbDiamMin.SelectedIndex < 0 Then
+            MsgBox("Valori non validi")
             Exit Sub
         End If
 
@@ -35,8 +41,6 @@ Public Class frmTubo : Inherits LogicalForm
         ' The list is rebuilt with the same call riempicombodia used to fill the diameter combos.
         ' The combo indexes only line up with it while the materials and families are unchanged.
         _tubo.diametriPossibili = tElemento.DiametriAmmessi(_tubo)
-        ' With an empty list, SelectedIndex is -1 and the lookup fails, so d_max and d_min keep
-        ' their previous values.
         _tubo.d_max = _tubo.diametriPossibili(cmbDiamMax.SelectedIndex)
         _tubo.d_min = _tubo.diametriPossibili(cmbDiamMin.SelectedIndex)
 
@@ -54,6 +58,12 @@ Public Class frmTubo : Inherits LogicalForm
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnulla.Click
+        _tubo.acciaio = origAcciaio
+        _tubo.rame = origRame
+        _tubo.polietilene = origPolietilene
+        _tubo.famAcciaio = origFamAcciaio
+        _tubo.famRame = origFamRame
+        _tubo.famPolietilene = origFamPolietilene
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub
@@ -62,6 +72,12 @@ Public Class frmTubo : Inherits LogicalForm
         ' The flag stays False while controls are loaded from _tubo. This keeps the change
         ' handlers from writing back into _tubo or refilling the combos in the middle of the load.
         inizializzato = False
+        origAcciaio = _tubo.acciaio
+        origRame = _tubo.rame
+        origPolietilene = _tubo.polietilene
+        origFamAcciaio = _tubo.famAcciaio
+        origFamRame = _tubo.famRame
+        origFamPolietilene = _tubo.famPolietilene
         chkAutoLen.Checked = _tubo.autolunghezza
         txtLunghezza.Text = _tubo.Lunghezza
         chkAcciaio.Checked = _tubo.acciaio
@@ -154,7 +170,7 @@ Public Class frmTubo : Inherits LogicalForm
 
     ''' <summary>
     ''' DiametriAmmessi reads materials and families from _tubo, so the current selections are
-    ''' copied there first. These writes happen before OK, so Cancel does not undo them.
+    ''' copied there first. These writes happen before OK; Cancel puts back the values read at load.
     ''' </summary>
     Private Sub riempicombodia()
         _tubo.acciaio = chkAcciaio.Checked
@@ -238,11 +254,12 @@ Public Class frmTubo : Inherits LogicalForm
 
     Private Sub btnK_Click(sender As Object, e As EventArgs) Handles btnK.Click
 
-        Dim formp As New frmPerditeConcentrate(_tubo.concentrate)
-        Dim r As DialogResult = formp.ShowDialog
-        If r = System.Windows.Forms.DialogResult.OK Then
-            txtK.Text = Format(_tubo.concentrate.k, "0.00")
-        End If
+        Using formp As New frmPerditeConcentrate(_tubo.concentrate)
+            Dim r As DialogResult = formp.ShowDialog
+            If r = System.Windows.Forms.DialogResult.OK Then
+                txtK.Text = Format(_tubo.concentrate.k, "0.00")
+            End If
+        End Using
 
     End Sub
 
