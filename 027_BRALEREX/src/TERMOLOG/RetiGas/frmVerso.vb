@@ -10,11 +10,15 @@ Public Class frmVerso
     Public _verso As tVerso
     Dim inizializzato As Boolean = False
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        ' Any failing step, such as CDbl on empty or non-numeric text, is skipped and the next one
-        ' runs; the dialog still closes with OK.
-        On Error Resume Next
+        ' The numeric texts and both diameter choices are checked before any field of _verso is
+        ' written; the dialog closes with OK only after all of them are saved.
         If chkAcciaio.Checked = False And chkPVC.Checked = False And chkRame.Checked = False Then
             MsgBox("Seleziona almeno un materiale")
+            Exit Sub
+        End If
+        If Not IsNumeric(txtLunghezza.Text) OrElse Not IsNumeric(txtK.Text) OrElse Not IsNumeric(txtdZ.Text) _
+            OrElse cmbDiamMax.SelectedIndex < 0 OrElse cmbDiamMin.SelectedIndex < 0 Then
+            MsgBox("Inserisci valori numerici validi e seleziona i diametri")
             Exit Sub
         End If
         _verso.Lunghezza = CDbl(txtLunghezza.Text)
@@ -50,8 +54,14 @@ Public Class frmVerso
         chkPVC.Checked = _verso.polietilene
         ' This is set before riempiCombo, so the family SelectedIndexChanged handlers do run while
         ' the combos are filled.
+        Dim famAcciaio As String = _verso.famAcciaio
+        Dim famRame As String = _verso.famRame
+        Dim famPolietilene As String = _verso.famPolietilene
         inizializzato = True
         riempiCombo()
+        If famAcciaio IsNot Nothing AndAlso cmbFamAcciaio.Items.Contains(famAcciaio) Then cmbFamAcciaio.SelectedItem = famAcciaio
+        If famRame IsNot Nothing AndAlso cmbFamRame.Items.Contains(famRame) Then cmbFamRame.SelectedItem = famRame
+        If famPolietilene IsNot Nothing AndAlso cmbFamPolietilene.Items.Contains(famPolietilene) Then cmbFamPolietilene.SelectedItem = famPolietilene
         txtNome.Text = _verso.Nome
         txtdZ.Text = _verso.dZ
         ' The text must match the "DN - materiale" format from riempicombodia for the stored
@@ -195,12 +205,13 @@ Public Class frmVerso
     End Sub
 
     Private Sub btnK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnK.Click
-        Dim frm As New frmPerditeConcentrate(_verso.concentrate)
-        If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' k is read back from the edited concentrate object, for example 1.234 shown as
-            ' "1.23".
-            txtK.Text = Format(_verso.concentrate.k, "0.00")
-        End If
+        Using frm As New frmPerditeConcentrate(_verso.concentrate)
+            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' k is read back from the edited concentrate object, for example 1.234 shown as
+                ' "1.23".
+                txtK.Text = Format(_verso.concentrate.k, "0.00")
+            End If
+        End Using
     End Sub
 
     Private Sub frmVerso_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
