@@ -14,9 +14,9 @@ Public Class clStampaBonus
     ''' </summary>
     Public Shared Function stampaAccessoDetrazioni(ByVal scenario As Archivi.Certificazione.Scenario) As String
 
-        ' Any statement that throws is skipped and execution goes on with the next one. The path
-        ' is still returned, even if the template could not be copied or a merge failed.
-        On Error Resume Next
+        ' Any statement that throws ends the function and the exception reaches the caller. The
+        ' path is returned only after the template has been copied, merged and saved.
+        On Error GoTo 0
 
         Dim _filename = Path.Combine(clGlobal.folderTemp, "Fotovoltaico_valutazione.doc")
         ' The template is copied and the copy is filled, so the template itself is never written.
@@ -618,8 +618,8 @@ Public Class clStampaBonus
     End Function
     ''' <summary>
     ''' Strips only the &lt;b&gt; and &lt;/b&gt; tags and turns &lt;br/&gt; into a space; any other
-    ''' markup is kept. A Nothing note throws inside this function. The caller then skips the row,
-    ''' and that bonus section is merged empty.
+    ''' markup is kept. A Nothing note throws inside this function, and the exception reaches the
+    ''' caller of stampaAccessoDetrazioni.
     ''' </summary>
     Private Shared Function filtraTagHTML(ByVal testo As String) As String
 
