@@ -168,20 +168,19 @@ Namespace TERMOLOG.Solare
                             frm.DescrioneVisibile = ostacolo.MostraTesto
                             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
 
+                                Undo_Push()
+
                                 ostacolo.Descrizione = frm.Descrizione
                                 ostacolo.MostraTesto = frm.DescrioneVisibile
                                 ostacolo.Opacità = frm.Opacita
                                 ostacolo.Colore = Color.Black
                                 ostacolo.ColoreSfondo = frm.Colore
                                 ostacolo.Bloccato = False
-                                ostacolo.MostraTesto = False
                                 ostacolo.Beta = 0
                                 ostacolo.Poligono.clear()
                                 ' The building polygon is rebuilt entirely from the dialog values
                                 ' and then kept from dropping below -45.
                                 Ostacolo_CalcolaPoligonoPerEdificio(ostacolo, frm)
-
-                                Undo_Push()
 
                                 ' sh(1) is still valid here because editing does not reorder the
                                 ' list.
@@ -498,7 +497,6 @@ Namespace TERMOLOG.Solare
                     ostacolo.ColoreSfondo = frm.Colore
                     ostacolo.Opacità = frm.Opacita
                     ostacolo.Bloccato = False
-                    ostacolo.MostraTesto = False
                     ostacolo.Beta = 0
                     ostacolo.Edificio = True
                     ostacolo.Tipo = clOstacolo.E_TIPO.E_TIPO_EDIFICIO

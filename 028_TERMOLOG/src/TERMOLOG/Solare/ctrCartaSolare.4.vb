@@ -349,6 +349,8 @@ Partial Public Class ctrCartaSolare
 
                                 Undo_Push()
                                 O.Opacità = fed.Opacita
+                                O.Descrizione = fed.Descrizione
+                                O.MostraTesto = fed.DescrioneVisibile
 
                                 O.Altezza = fed.Altezza
                                 O.Larghezza = fed.Larghezza
