@@ -67,11 +67,11 @@ Public Class ctrConsumoDettagliato
     End Sub
     ''' <summary>
     ''' Returns the first row whose description is empty, e.g. 4 when rows 1 to 3 are filled, and
-    ''' returns 1 when no row is empty.
+    ''' returns the row after the last one when no row is empty.
     ''' </summary>
     Private Function calcolaOffset() As Integer
         On Error Resume Next
-        Dim offset As Integer = 1
+        Dim offset As Integer = gridApparecchi.RowCount + 1
         For i As Integer = 1 To gridApparecchi.RowCount
             If gridApparecchi(i, 1).Text = "" Then
                 offset = i
@@ -491,10 +491,9 @@ Public Class ctrConsumoDettagliato
                 btnNuovo.Visible = False
 
                 CtrConsumoSettimanale1.Visible = True
-                ' The profile shown is taken from listaUtenze at index row minus 1, not from the
-                ' Tag in the grid. So grid rows must still match the list order set by New_Load.
-                CtrConsumoSettimanale1.Uso = listaUtenze(gridApparecchi.CurrentCell.RowIndex - 1).UsoSettimanale
-                CtrConsumoSettimanale1.New_Load(listaUtenze(gridApparecchi.CurrentCell.RowIndex - 1).Descrizione)
+                ' The profile shown is read from the Tag of the current row in the grid.
+                CtrConsumoSettimanale1.Uso = LeggiUso(gridApparecchi(gridApparecchi.CurrentCell.RowIndex, eCol.ore).Tag)
+                CtrConsumoSettimanale1.New_Load(gridApparecchi(gridApparecchi.CurrentCell.RowIndex, eCol.descrizione).Text)
                 RaiseEvent Blocca(Me, e)
                 Me.ResumeLayout()
             End If
@@ -507,10 +506,23 @@ Public Class ctrConsumoDettagliato
         ' formatted with one decimal, into its hours cell.
         gridApparecchi(gridApparecchi.CurrentCell.RowIndex, eCol.ore).Tag = CtrConsumoSettimanale1.Registra()
         gridApparecchi(gridApparecchi.CurrentCell.RowIndex, eCol.ore).CellValue = CtrConsumoSettimanale1.UsoInOre.ToString("N1")
+        Calcola()
         RaiseEvent Cambiato(Me, e)
         RaiseEvent Blocca(Me, e)
         EsciDaOre()
     End Sub
+    Private Function LeggiUso(ByVal uso As String) As List(Of Boolean())
+        If uso = "" Then Return Nothing
+        Dim lista As New List(Of Boolean())
+        For Each giorno As String In uso.Split("|")
+            Dim usoGiornaliero(23) As Boolean
+            For h As Integer = 0 To 23
+                usoGiornaliero(h) = giorno(h) = "1"
+            Next
+            lista.Add(usoGiornaliero)
+        Next
+        Return lista
+    End Function
     Private Sub EsciDaOre()
         On Error Resume Next
         CtrConsumoSettimanale1.Visible = False
@@ -639,8 +651,10 @@ Public Class ctrConsumoDettagliato
             If usoUno(i) = "0" Then
                 usoDue += "1"
                 c += 1
-            Else
+            ElseIf usoUno(i) = "1" Then
                 usoDue += "0"
+            Else
+                usoDue += usoUno(i)
             End If
         Next
         gridApparecchi(riga, eCol.ore).CellValue = c / 7
