@@ -134,6 +134,7 @@ Public Class ctrDatiAnnuali
     Public Sub SetTooltip(ByVal tt As Syncfusion.Windows.Forms.Tools.ToolTipInfo)
         For ci As Int32 = 2 To 12 Step 2
             Me.gridDati.Item(1, ci).CellTipText = tt.Body.Text
+            Me.gridDati.Item(2, ci).CellTipText = tt.Body.Text
         Next
     End Sub
 
