@@ -607,7 +607,10 @@ Public Class ctrFabbisognoElettrico
 
         Dim mese As Integer = getMese()
 
-        If meseEsterno <> -1 Then mese = meseEsterno
+        If meseEsterno <> -1 AndAlso meseEsterno <> mese Then
+            mese = meseEsterno
+            SelezionaMese(mese)
+        End If
 
         If testo.ToLower = "ufficio" OrElse testo.ToLower = "appartamento" Then
             If testo.ToLower = "appartamento" Then
