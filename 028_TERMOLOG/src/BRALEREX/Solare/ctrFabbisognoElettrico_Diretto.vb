@@ -211,10 +211,16 @@ Public Class ctrFabbisognoElettrico_Diretto
     Private Sub LinkLabel3_Click(sender As Object, e As EventArgs) Handles LinkLabel3.Click
         On Error Resume Next
         If cmbUnita2.Nodes.Count > 0 Then
-            ' Only the selection is cleared. Checked nodes, which Registra saves, are left as they
-            ' are.
+            ' The checks and the selection are cleared, and Registra saves the empty unit list.
+            For Each nod As Node In cmbUnita2.Nodes
+                nod.Checked = False
+            Next
             cmbUnita2.SelectedNode = Nothing
         End If
+        If pEsci Then Exit Sub
+        Registra()
+        multisel()
+        RaiseEvent Cambiato(Nothing, e)
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
@@ -257,7 +263,7 @@ Public Class ctrFabbisognoElettrico_Diretto
         If e.KeyChar.Equals(Convert.ToChar(".")) Or e.KeyChar.Equals(Convert.ToChar(",")) Then
             'se il separatore non è quello corretto lo sostituisco 
             If Asc(e.KeyChar.ToString) <> Asc(Trim(Strumenti.Programma.Sep_Dec)) Then
-                e.Handled = True
+                e.Handled = False
                 e.KeyChar = CChar(Strumenti.Programma.Sep_Dec)
             End If
         End If
@@ -272,6 +278,10 @@ Public Class ctrFabbisognoElettrico_Diretto
     Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         On Error Resume Next
 
+        If Not IsNumeric(txtValore.Text) Then
+            MsgBox("Valore non valido", MsgBoxStyle.Exclamation, My.Resources.ATTENZIONE)
+            Exit Sub
+        End If
         If MsgBox("Copio il valore su tutti i mesi?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.ATTENZIONE) = vbNo Then Exit Sub
         ' Months in which at least one electric load with the same description was updated. The
         ' months not listed get a new load.
@@ -283,6 +293,7 @@ Public Class ctrFabbisognoElettrico_Diretto
                     ' is overwritten, including several in the same month.
                     If u.Descrizione = txtDescrizione.Text Then
                         u.Energia = txtValore.Text
+                        u.Potenza = u.Energia / numGiorniMese / 24
                         u.TipoCarico = getTipoCarico()
                         u.CaricoPartiComuni = chkCOmune.Checked
                         u.GUIDUnita = ""
