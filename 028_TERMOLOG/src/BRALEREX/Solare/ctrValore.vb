@@ -1,5 +1,7 @@
 Namespace TERMOLOG.Solare
 Public Class ctrValore
+    Private fontValore As Font
+
     Public Sub New()
 
         ' Chiamata richiesta da Progettazione Windows.
@@ -22,11 +24,14 @@ Public Class ctrValore
     ''' </summary>
     Public Sub SetValore(valore As String, Optional piccolo As Boolean = False)
         lblValore.Text = valore
+        Dim precedente As Font = fontValore
         If piccolo Then
-            lblValore.Font = New Font("Segoe UI", 8, FontStyle.Bold)
+            fontValore = New Font("Segoe UI", 8, FontStyle.Bold)
         Else
-            lblValore.Font = New Font("Segoe UI", 14, FontStyle.Bold)
+            fontValore = New Font("Segoe UI", 14, FontStyle.Bold)
         End If
+        lblValore.Font = fontValore
+        If precedente IsNot Nothing Then precedente.Dispose()
     End Sub
 
     Public Sub setImage(immagine As Image)
