@@ -165,6 +165,7 @@ Public Class ctrWizardFotovoltaico_Passo4
         If Tp.ShowDialog = DialogResult.OK Then
             txtCostoLavoriTrainanti.Text = Tp.TotalePreventivo
         End If
+        Tp.Dispose()
 
     End Sub
 
@@ -179,6 +180,7 @@ Public Class ctrWizardFotovoltaico_Passo4
         If Tp.ShowDialog = DialogResult.OK Then
             txtCostoInstallazione.Text = Tp.TotalePreventivo
         End If
+        Tp.Dispose()
     End Sub
 
     Sub New()
