@@ -57,6 +57,7 @@ Public Class ctr_3D
     Private p3DRaggio_x As Single
     Private p3DRaggio_y As Single
     Private mostraSunchart As Boolean = True
+    Private markerSole As Joint
     ''' <summary>
     ''' Indices 0 to 3 map to Light1 to Light4 and index 4 to the sun light, Light5.
     ''' </summary>
@@ -262,13 +263,13 @@ Public Class ctr_3D
                     ViewPort1.OpenFile(fileSorgente)
                     Dim nomefile As String = Path.Combine(Path.GetDirectoryName(fileSorgente), "orientazione.txt")
                     If File.Exists(nomefile) Then
-                        Dim fp As StreamReader = My.Computer.FileSystem.OpenTextFileReader(Path.Combine(clGlobal.folderTemp, "orientazione.txt"))
+                        Dim fp As StreamReader = My.Computer.FileSystem.OpenTextFileReader(nomefile)
                         ' Val reads the leading number on the first line; text that is not numeric
                         ' gives 0.
                         AngoloOrientamento = Val(fp.ReadLine)
                         fp.Close()
                         If AngoloOrientamento < 0 Then
-                            AngoloOrientamento = (360 - AngoloOrientamento)
+                            AngoloOrientamento = (360 + AngoloOrientamento)
                         End If
                         ' The view cube is rotated by −AngoloOrientamento, the same sign the sun
                         ' chart uses, so both agree.
@@ -363,6 +364,7 @@ Public Class ctr_3D
 
         Clipboard.GetImage().Save(nomefile, System.Drawing.Imaging.ImageFormat.Png)
         Clipboard.Clear()
+        If Not File.Exists(nomefile) Then Exit Sub
 
         Call AggiungiAnteprima(nomefile)
 
@@ -648,12 +650,13 @@ Public Class ctr_3D
             Dim ju As New Joint(rx, ry, Z, r, 4)
             ju.ColorMethod = CType(0, colorMethodType)
             ju.Color = Color.Yellow
-            ' The sun marker is kept as the last entity. A Joint in that position is replaced, so
-            ' there is only ever one marker.
-            If TypeOf (ViewPort1.Entities.Item(ViewPort1.Entities.Count - 1)) Is Joint Then
-                ViewPort1.Entities.RemoveAt(ViewPort1.Entities.Count - 1)
+            ' The previous sun marker is removed before the new one is added, so there is only
+            ' ever one marker.
+            If markerSole IsNot Nothing Then
+                ViewPort1.Entities.Remove(markerSole)
             End If
             ViewPort1.Entities.Add(ju)
+            markerSole = ju
             ViewPort1.Invalidate()
         End If
 
@@ -767,14 +770,14 @@ Public Class ctr_3D
                     massimo = 360 + massimo
                 End If
                 If massimo > 360 Then
-                    massimo = 360 - massimo
+                    massimo = massimo - 360
                 End If
 
                 If minimo < 0 Then
                     minimo = 360 + minimo
                 End If
                 If minimo > 360 Then
-                    minimo = 360 - minimo
+                    minimo = minimo - 360
                 End If
 
                 Dim angoloPanellaV As Double = angoloPannello + 90
@@ -1038,6 +1041,7 @@ Public Class ctr_3D
                 For Each maglia As Entities.Mesh In .GetPolygonMeshes
                     Dim trianTmp As devDept.Geometry.IndexTriangle() = maglia.Triangles
                     Dim vertTmp As devDept.Geometry.Point3D() = maglia.Vertices
+                    ap = New devDept.Geometry.AreaProperties
                     ap.Add(vertTmp, trianTmp)
                     tmpArea = ap.Area
 
@@ -1061,6 +1065,8 @@ Public Class ctr_3D
             ViewPort1.Light2.Active = True
             ViewPort1.Light3.Active = True
             ViewPort1.Light4.Active = True
+            ViewPort1.Light5.Active = False
+            ViewPort1.Invalidate()
         End If
     End Sub
 
