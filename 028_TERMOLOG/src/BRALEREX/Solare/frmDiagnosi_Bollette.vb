@@ -116,6 +116,7 @@ Public Class frmDiagnosi_Bollette
         On Error Resume Next
         Dim f As New frmCondominio
         f.ShowDialog()
+        f.Dispose()
         ' Reloads so codes saved when frmCondominio closes appear at once.
         RiempiComboPOD()
     End Sub
