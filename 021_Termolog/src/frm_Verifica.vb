@@ -10,7 +10,8 @@ Public Class frm_Verifica
     Inherits RensaTra.LogicalForm
     ''' <summary>
     ''' While True, aggiornaTutto draws nothing, so selection changes made while loading don't
-    ''' redraw. CaricaForm sets it True, and only the Shown handler sets it False.
+    ''' redraw. CaricaForm sets it True, and the Shown handler or a reload after the conditions
+    ''' editor sets it False.
     ''' </summary>
     Dim pEsci As Boolean
 
@@ -114,6 +115,8 @@ Public Class frm_Verifica
 
     Dim p_DiagT As DrawTemperatura
     Dim p_DiagP As New DrawPressione()
+    Dim p_DiagTMesi(11) As DrawTemperatura
+    Dim p_DiagPMesi(11) As DrawPressione
 
     Dim p_Strati As Boolean ' true se gli strati sono disegnati
 
@@ -375,8 +378,8 @@ Public Class frm_Verifica
         ChartControl1.ShowLegend = False
         Dim lista As New List(Of String)
         Dim valori As New List(Of Double)
-        ' Combo entry k reads column 3 + 3k, so entry 0 reads column 3 and entry 1 reads column 6.
-        Dim ColComboBox As Integer = 3 + ComboBox1.SelectedIndex * 3
+        ' Combo entry k reads column 3 + 2k, so entry 0 reads column 3 and entry 1 reads column 5.
+        Dim ColComboBox As Integer = 3 + ComboBox1.SelectedIndex * 2
         Dim c As Integer
         ' Builds the chart in heating-season order. Month M sits in row M + 1. With MeseInizioRisc
         ' = 10, MeseFineRisc = 4 and RowCount = 13, the three loops read rows 11-13 (Oct-Dec), 2-5
@@ -448,6 +451,7 @@ Public Class frm_Verifica
         Dim mese As Integer
 
         mese = cmbToolMese.SelectedIndex
+        Dim p_y As Single = Me.p_y
         Dim testo As String
         Dim s As Integer
         Dim Pos As Single, dPos As Single
@@ -501,8 +505,7 @@ Public Class frm_Verifica
                         strFormatoTxt.Alignment = StringAlignment.Near
 
                         If p_DiagT.Strati.Count > 0 Then
-                            ' This changes the field itself, not a local copy, so the offset stays
-                            ' until the next MouseMove overwrites p_y.
+                            ' This changes a local copy, so the field keeps the MouseMove position.
                             p_y += 22
                         End If
 
@@ -532,7 +535,7 @@ Public Class frm_Verifica
 
     ''' <summary>
     ''' The month comes from the sender's Name, so these strings must match the designer names.
-    ''' p_DiagT and p_DiagP hold the layers of the picture drawn last, not necessarily this one.
+    ''' Each picture reads the layers that aggiornaPicture stored for its own month.
     ''' </summary>
     Private Sub PicAltre_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pct01.Paint, pct02.Paint, pct03.Paint, pct04.Paint,
                                                                                                      pct05.Paint, pct06.Paint, pct07.Paint, pct08.Paint,
@@ -580,6 +583,9 @@ Public Class frm_Verifica
 
         If pDisegno.Orientamento = Opaca.E_ORIENTAMENTO_OPACA.E_ORIZZONTALE Then Exit Sub
 
+        Dim p_DiagT As DrawTemperatura = If(p_DiagTMesi(mese), Me.p_DiagT)
+        Dim p_DiagP As DrawPressione = If(p_DiagPMesi(mese), Me.p_DiagP)
+        Dim p_y As Single = Me.p_y
         Dim s As Integer = fromXToStrato(p_x)
         Dim testo As String
         Dim Pos As Single, dPos As Single
@@ -737,6 +743,7 @@ Public Class frm_Verifica
         ' to its own month.
         cmbToolMese.Enabled = (PicGLASER.Visible = True)
         fontSize = 7.0F
+        Dim g As Graphics = Me.CreateGraphics()
         Select Case numContesto
 
             Case 0
@@ -749,7 +756,7 @@ Public Class frm_Verifica
                 ' origin.
                 context = BufferedGraphicsManager.Current
                 context.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto = context.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto = context.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto.Graphics
                 ' The single large picture uses 9 pt text. The monthly thumbnails keep 7 pt.
                 fontSize = 9
@@ -761,7 +768,7 @@ Public Class frm_Verifica
 
                 context1 = BufferedGraphicsManager.Current
                 context1.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto1 = context1.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto1 = context1.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto1.Graphics
             Case 2
                 If Not (context2 Is Nothing) Then _
@@ -771,7 +778,7 @@ Public Class frm_Verifica
 
                 context2 = BufferedGraphicsManager.Current
                 context2.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto2 = context2.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto2 = context2.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto2.Graphics
             Case 3
                 If Not (context3 Is Nothing) Then _
@@ -781,7 +788,7 @@ Public Class frm_Verifica
 
                 context3 = BufferedGraphicsManager.Current
                 context3.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto3 = context3.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto3 = context3.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto3.Graphics
             Case 4
                 If Not (context4 Is Nothing) Then _
@@ -791,7 +798,7 @@ Public Class frm_Verifica
 
                 context4 = BufferedGraphicsManager.Current
                 context4.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto4 = context4.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto4 = context4.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto4.Graphics
             Case 5
                 If Not (context5 Is Nothing) Then _
@@ -801,7 +808,7 @@ Public Class frm_Verifica
 
                 context5 = BufferedGraphicsManager.Current
                 context5.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto5 = context5.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto5 = context5.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto5.Graphics
             Case 6
                 If Not (context6 Is Nothing) Then _
@@ -811,7 +818,7 @@ Public Class frm_Verifica
 
                 context6 = BufferedGraphicsManager.Current
                 context6.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto6 = context6.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto6 = context6.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto6.Graphics
             Case 7
                 If Not (context7 Is Nothing) Then _
@@ -821,7 +828,7 @@ Public Class frm_Verifica
 
                 context7 = BufferedGraphicsManager.Current
                 context7.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto7 = context7.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto7 = context7.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto7.Graphics
             Case 8
                 If Not (context8 Is Nothing) Then _
@@ -831,7 +838,7 @@ Public Class frm_Verifica
 
                 context8 = BufferedGraphicsManager.Current
                 context8.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto8 = context8.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto8 = context8.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto8.Graphics
             Case 9
                 If Not (context9 Is Nothing) Then _
@@ -841,7 +848,7 @@ Public Class frm_Verifica
 
                 context9 = BufferedGraphicsManager.Current
                 context9.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto9 = context9.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto9 = context9.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto9.Graphics
             Case 10
                 If Not (context10 Is Nothing) Then _
@@ -851,7 +858,7 @@ Public Class frm_Verifica
 
                 context10 = BufferedGraphicsManager.Current
                 context10.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto10 = context10.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto10 = context10.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto10.Graphics
             Case 11
                 If Not (context11 Is Nothing) Then _
@@ -861,7 +868,7 @@ Public Class frm_Verifica
 
                 context11 = BufferedGraphicsManager.Current
                 context11.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto11 = context11.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto11 = context11.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto11.Graphics
             Case 12
                 If Not (context12 Is Nothing) Then _
@@ -871,7 +878,7 @@ Public Class frm_Verifica
 
                 context12 = BufferedGraphicsManager.Current
                 context12.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto12 = context12.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto12 = context12.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto12.Graphics
             ' Any numContesto above 12 reuses buffer 12.
             Case Else
@@ -882,9 +889,10 @@ Public Class frm_Verifica
 
                 context12 = BufferedGraphicsManager.Current
                 context12.MaximumBuffer = New Size(dove.Width + 1, dove.Height + 1)
-                contesto12 = context12.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+                contesto12 = context12.Allocate(g, New Rectangle(0, 0, Me.Width, Me.Height))
                 contestoc = contesto12.Graphics
         End Select
+        g.Dispose()
 
         contestoc.Clear(Color.White)
         Dim recblu As New Pen(Color.Silver, 1)
@@ -1148,6 +1156,10 @@ Public Class frm_Verifica
             End If
         End If
 
+        If numContesto >= 1 And numContesto <= 12 Then
+            p_DiagTMesi(numContesto - 1) = p_DiagT
+            p_DiagPMesi(numContesto - 1) = p_DiagP
+        End If
         ' These fields are overwritten on every call. After aggiornaTutto redraws the grid of
         ' twelve, they hold the values of pct12, which the Paint handlers then use for every
         ' picture.
@@ -1511,6 +1523,8 @@ Public Class frm_Verifica
 
             pGlaser.LeCC = pCC
             CaricaForm()
+            pEsci = False
+            aggiornaTutto()
         End If
     End Sub
 
