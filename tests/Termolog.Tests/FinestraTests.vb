@@ -297,6 +297,8 @@ Public Class FinestraTests
         Dim f = NuovoProgettoConParete(0)
         Dim file = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "salva_" & Guid.NewGuid.ToString("N"))).FullName, "Casa.RelX")
         Programma.PathRelXCorrente = file
+        ' no report held, as at the program's start (a report opened and closed by an earlier test leaves the read-only state)
+        Programma.GestioneFileReadOnly.SetFile("")
         ' The save takes the general data as the panel holds them: the project's municipality (entered in the archive)
         ' and the kind of work chosen.
         Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)

@@ -28,6 +28,8 @@ Public Class Issue94CTests
         Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
         Dim cartella = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "copia_" & Guid.NewGuid.ToString("N"))).FullName
         Programma.PathRelXCorrente = Path.Combine(cartella, "Casa.RelX")
+        ' no report held, as at the program's start (a report opened and closed by an earlier test leaves the read-only state)
+        Programma.GestioneFileReadOnly.SetFile("")
         ' the save takes the general data as the panel holds them: the project's municipality (in the archive) and the kind of work
         Dim db = Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
         Directory.CreateDirectory(Path.GetDirectoryName(db))
