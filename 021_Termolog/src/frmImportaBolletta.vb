@@ -83,6 +83,14 @@ Public Class frmImportaBolletta
         Else
             iWorkbook = iApplication.Workbooks.Open(New MemoryStream(xx), Syncfusion.XlsIO.ExcelOpenType.Automatic)
         End If
+        If iWorkbook Is Nothing Then
+            excelEngine.Dispose()
+            gridBollette.BrowseOnly = True
+            PanelWait.Visible = False
+            MsgBox(My.Resources.impD_il_file_non_e_accessibile_, MsgBoxStyle.Information, My.Resources.Attenzione)
+            pNomeFile = ""
+            Exit Sub
+        End If
         Dim GridXlsConverter As New GridExcelConverterControl()
 
         Dim pNascondiDati As Boolean = False
@@ -119,6 +127,8 @@ Public Class frmImportaBolletta
             Next
             gridBollette.Rows.InsertRange(gridBollette.RowCount + 1, 1)
         Next
+        iWorkbook.Close()
+        excelEngine.Dispose()
 
         ' Fitting widths is skipped for 40 or more columns.
         If gridBollette.ColCount < 40 Then gridBollette.ColWidths.ResizeToFit(GridRangeInfo.Cols(1, gridBollette.ColCount), GridResizeToFitOptions.IncludeHeaders)
@@ -231,6 +241,7 @@ Public Class frmImportaBolletta
 
         Dim kk As String = ""
 
+        cmb.Items.Clear()
         cmb.Items.Add("-")
 
         Do

@@ -57,6 +57,14 @@ Public Class frmImportaBolletta
             App = Exc.Excel
 
             Wor = App.Workbooks.Open(New IO.MemoryStream(Arr1), Syncfusion.XlsIO.ExcelOpenType.Automatic)
+            If Wor Is Nothing Then
+                Exc.Dispose()
+                gridBollette.BrowseOnly = True
+                PanelWait.Visible = False
+                MsgBox("Il file non è leggibile", MsgBoxStyle.Information, "Attenzione")
+                pNomeFile = ""
+                Exit Sub
+            End If
 
             Dim excelConverterControl As Syncfusion.GridExcelConverter.GridExcelConverterControl = New Syncfusion.GridExcelConverter.GridExcelConverterControl
             Dim UI As Boolean = False
@@ -72,7 +80,7 @@ Public Class frmImportaBolletta
                 excelConverterControl.ExcelToGrid(sheet, gridMdl)
 
                 If gridMdl.ColCount > gridBollette.ColCount Then
-                    gridBollette.Cols.InsertRange(gridBollette.ColCount, gridMdl.ColCount - gridBollette.ColCount)
+                    gridBollette.Cols.InsertRange(gridBollette.ColCount + 1, gridMdl.ColCount - gridBollette.ColCount)
                 End If
 
                 For i = 1 To gridMdl.RowCount
@@ -98,6 +106,9 @@ Public Class frmImportaBolletta
 
                 gridBollette.Rows.InsertRange(gridBollette.RowCount + 1, 1)
             Next
+
+            Wor.Close()
+            Exc.Dispose()
 
             ' Static cells keep the preview read-only even where BrowseOnly is not enforced.
             For j = 1 To gridBollette.ColCount
@@ -189,6 +200,7 @@ Public Class frmImportaBolletta
 
         ' Item 0 is the "-" placeholder, so SelectedIndex j maps straight to grid column j. Index
         ' 0 means the field is not mapped.
+        cmb.Items.Clear()
         cmb.Items.Add("-")
 
         at = 0
@@ -205,7 +217,7 @@ Public Class frmImportaBolletta
             If Ch = 26 Then
                 Ag = Chr(65 + at)
                 at = at + 1
-                Ch = 1
+                Ch = 0
             End If
             cmb.Items.Add(Sm)
         Next
@@ -423,7 +435,7 @@ Public Class frmImportaBolletta
         For Each riga As String In bollette
             linea = riga.Split(vbTab)
 
-            If Not IsNumeric(riga(2)) Then
+            If Not IsNumeric(linea(2)) Then
                 Call aggiungiRigaBolletta(griglia, nRiga, linea(0), linea(1), linea(2), linea(3), linea(4), linea(5), 0, 0, 0, 0, 0, "", "")
             Else
                 Call aggiungiRigaBolletta(griglia, nRiga, linea(0), linea(1), Val(linea(2)).ToString, Val(linea(3)).ToString, Val(linea(4)).ToString, Val(linea(5)).ToString, 0, 0, 0, 0, 0, "", "123456789")
