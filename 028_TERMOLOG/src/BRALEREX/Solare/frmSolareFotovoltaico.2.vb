@@ -327,7 +327,7 @@ Partial Public Class frmSolareFotovoltaico
                 Me.cartaSolare_Aggiorna()
 
                 Me.PanelCartaSolare2.Visible = True
-                Me.PanelDatiGenerali.BringToFront()
+                Me.PanelCartaSolare2.BringToFront()
 
             Case Me.RibbonControl1.SelectedRibbonTabItem Is Me.TabCarico
                 Me.PanelCaricoElettrico.Visible = True
