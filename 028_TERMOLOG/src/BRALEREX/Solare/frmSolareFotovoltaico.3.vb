@@ -129,7 +129,7 @@ Partial Public Class frmSolareFotovoltaico
             Case Keys.F12
                 ' Ctrl+F12 opens, Ctrl+Shift+F12 saves under a new name, and Shift+F12 saves; the
                 ' modifier checks keep the three apart.
-                If e.Control And Not (e.Shift Or e.Alt) Then IO_Carica("")
+                If e.Control And Not (e.Shift Or e.Alt) AndAlso IO_Carica("") Then pProgettoAperto = True
                 If e.Control And e.Shift And Not e.Alt Then btnSuperTab_SalvaConNome.RaiseClick(DevComponents.DotNetBar.eEventSource.Keyboard)
                 If e.Shift And Not (e.Control Or e.Alt) Then IO_Salva()
             Case Else
@@ -176,8 +176,8 @@ Partial Public Class frmSolareFotovoltaico
             ' a third value.
             If My.Application.CommandLineArgs.Count > 0 Then
                 Dim nomefile As String = My.Application.CommandLineArgs.Item(0)
-                Dim istanzaminima As String = My.Application.CommandLineArgs.Item(2)
-                foldertemp = My.Application.CommandLineArgs.Item(1)
+                Dim istanzaminima As String = If(My.Application.CommandLineArgs.Count > 2, My.Application.CommandLineArgs.Item(2), "")
+                If My.Application.CommandLineArgs.Count > 1 Then foldertemp = My.Application.CommandLineArgs.Item(1)
                 ' The literal "*.slry" asks for a new project and runs the wizard instead of
                 ' opening a file.
                 If nomefile.ToLower = "*.slry".ToLower Then
@@ -414,6 +414,9 @@ Partial Public Class frmSolareFotovoltaico
             If oretemp <> "" Then
                 FileCopy(oretemp, nomefile + ".back")
             End If
+        End If
+        If oretemp <> "" Then
+            File.Delete(oretemp)
         End If
         Return comprimi
     End Function
