@@ -101,9 +101,8 @@ Partial Public Class frmSolareFotovoltaico
             ' qui inserire dati del condominio quali
             istanzaPhv.NumUnita = myEdificio.UnitàImmobiliari.Count
             istanzaPhv.Condominio = New TERMOLOG.Archivi.Contabilizzazione.Condominio
-            ' City and address are copied from the source project only when no bridge file name
-            ' came back.
-            If pNomeFileCorrente = "" Then
+            ' City and address are copied from the source project when one came back.
+            If myProgetto IsNot Nothing Then
                 istanzaPhv.Condominio.Città.Nome = myProgetto.Comune
                 istanzaPhv.Condominio.Città.Indirizzo = myProgetto.Indirizzo & " " & myProgetto.NCivico
             End If
@@ -173,6 +172,7 @@ Partial Public Class frmSolareFotovoltaico
         ' Raising the click runs TABDatiGenerali_Click1, which registers the project data and
         ' refreshes the interface.
         TABDatiGenerali.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
+        Return True
     End Function
 
     Private Function IO_Chiudi() As Boolean
@@ -496,7 +496,9 @@ Partial Public Class frmSolareFotovoltaico
     Private Sub btnSuperTab_Apri_Click(sender As Object, e As EventArgs) Handles btnSuperTab_Apri.Click
         On Error Resume Next
         ApplicationButton1.Expanded = False
-        IO_Carica("")
+        If IO_Carica("") = True Then
+            pProgettoAperto = True
+        End If
     End Sub
     Private Sub btnSuperTab_Esci_Click(sender As Object, e As EventArgs) Handles btnSuperTab_Esci.Click
         Application.Exit()
@@ -545,8 +547,8 @@ Partial Public Class frmSolareFotovoltaico
         istanzaPhv.CaricoMensileV = New List(Of Single)
         istanzaPhv.CaricoMensileA = New List(Of Single)
 
-        ' Indices 1 to 11 of the monthly load are zeroed here.
-        For i = 1 To 11
+        ' Every monthly load value is zeroed here.
+        For i = 1 To 12
             istanzaPhv.CaricoElettricoMensile(i) = 0
         Next
 
