@@ -218,9 +218,13 @@ Partial Public Class frmSolareTermico_11328_11300
         ' a failing step fall through to the next line, so the reset at the end is still reached
         ' and the fields after the failure are still filled.
         pStoCaricando = True
-        ' If Carica fails, the steps below still run and read whatever pIstanzaSolare holds at
-        ' that point.
+        ' If Carica fails, the load stops here and the form is not filled from pIstanzaSolare.
+        Err.Clear()
         pIstanzaSolare.Carica(usanuovidati)
+        If Err.Number <> 0 Then
+            pStoCaricando = False
+            Exit Sub
+        End If
         clGlobal.impiantoSolareT = pIstanzaSolare
 
         p_Provincia = pIstanzaSolare.Provincia
