@@ -170,7 +170,7 @@ Partial Public Class frmSolareTermico_11328_11300
         Dim titolo = String.Concat(My.Resources.Irradiazione_solare_giornalier, Me.testo_Um, "/m²]")
 
         Dim subtitle As String = String.Empty
-        Dim labels As String() = New String(12) {}
+        Dim labels As String() = New String(11) {}
         Dim dict_Data As New Dictionary(Of String, List(Of Double))
         dict_Data.Add(My.Resources.Diretta, New List(Of Double))
         dict_Data.Add(My.Resources.Diffusa, New List(Of Double))
@@ -256,7 +256,7 @@ Partial Public Class frmSolareTermico_11328_11300
         ' The text file lists the comune on the first line and the address on the second.
         System.IO.File.WriteAllText(nomeFileTesto, CtrDatiProgetto1.Comune & vbCrLf & CtrDatiProgetto1.txtIndirizzo.Text & vbCrLf)
         'comprimo
-        IO_Comprimi()
+        If Not IO_Comprimi() Then Return MsgBoxResult.Cancel
 
         AggiornaCaption_ConPannelloSolare()
         IO_PushFile(True)
@@ -302,6 +302,7 @@ Partial Public Class frmSolareTermico_11328_11300
                 FileCopy(FileAppoggio, pNomeFileCorrente & ".back")
             End If
         End If
+        If FileAppoggio <> "" Then System.IO.File.Delete(FileAppoggio)
         Return ris
     End Function
 
