@@ -189,10 +189,18 @@ Partial Public Class frmSolareTermico_11328_11300
                         ' open.
                         pProgettoAperto = False
                         If (pathComandLine.ToLower().EndsWith(".slrx")) Then
-                            IO_Carica(pathComandLine)
-                            pProgettoAperto = True
-                            pModificato = False
-                            pNomeFileCorrente = pathComandLine
+                            ' An error that stops IO_Carica skips the assignment, so caricato stays
+                            ' False.
+                            Err.Clear()
+                            Dim caricato As Boolean = IO_Carica(pathComandLine)
+                            If (caricato) Then
+                                pProgettoAperto = True
+                                pModificato = False
+                                pNomeFileCorrente = pathComandLine
+                            Else
+                                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+                                pNomeFileCorrente = ""
+                            End If
                         End If
 
                         ' The read-only warning runs for any existing file, including ones that
@@ -418,7 +426,15 @@ Partial Public Class frmSolareTermico_11328_11300
             ' An existing file is loaded into the instance; otherwise a blank instance is created
             ' with different flags.
             pIstanzaSolare = New Archivi.Solare.clSolare(pNomeFileCorrente, p_DB_PerComune, Me.folderTemp, pAvviatoDaEsterno, False, False, False)
+            Err.Clear()
             pIstanzaSolare.Carica(False)
+            If (Err.Number <> 0) Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+                pNomeFileCorrente = ""
+            End If
+        End If
+
+        If Not (pNomeFileCorrente = "") Then
             Archivi.Elementi.clPannelloSolare.aggiungiPannelloLocale(pIstanzaSolare, cmbCollettore)
 
             ' Setta impianto solare globale
