@@ -154,19 +154,19 @@ Public Class ctrDatiGenerali
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        ' The map form is created once and reused. Town, address and number are copied only on the
-        ' first click, and the handler is attached only once.
+        ' The map form is created once and reused, and the handler is attached only once. Town,
+        ' address and number are copied on every click.
         If IsNothing(Me.frmMaps1) Then
             frmMaps1 = New TERMOLOG.Strumenti.frmMaps("")
             With frmMaps1
                 .CaptureMaps = True
-                .Comune = Me.txtCitta.Text
-                .Indirizzo = Me.txtIndirizzo.Text
-                .Civico = Me.txtNumero.Text
                 .folder = folderTemp
                 AddHandler .aggiorna, AddressOf immaginePronta
             End With
         End If
+        Me.frmMaps1.Comune = Me.txtCitta.Text
+        Me.frmMaps1.Indirizzo = Me.txtIndirizzo.Text
+        Me.frmMaps1.Civico = Me.txtNumero.Text
         Me.frmMaps1.ShowDialog()
     End Sub
 

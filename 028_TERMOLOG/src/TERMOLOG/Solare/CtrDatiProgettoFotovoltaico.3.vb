@@ -107,11 +107,14 @@ Partial Public Class ctrDatiProgettoFotovoltaico
     End Sub
 
     Public Function Registra() As Boolean
-        ' With On Error Resume Next a failing line, such as an unconvertible coordinate, is
-        ' skipped and the old value stays, yet the function still returns True once controllo
-        ' passes.
+        ' With On Error Resume Next a failing line is skipped and the old value stays; the
+        ' coordinates are checked first, so an unconvertible one stops the save.
         On Error Resume Next
         If Not controllo() Then Return False
+        If Not IsNumeric(txtCoordinateGISLat.Text) OrElse Not IsNumeric(txtCoordinateGISLon.Text) Then
+            MsgBox("Coordinate GIS non valide.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Resources.Attenzione0)
+            Return False
+        End If
 
         impiantoSolareF.Comune = cmbComune.Text
         impiantoSolareF.Provincia = p_Provincia
@@ -515,12 +518,12 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         If IsNothing(frmMaps1) Then
             frmMaps1 = New TERMOLOG.Strumenti.frmMaps("copertina_phv.jpg")
             frmMaps1.CaptureMaps = True
-            frmMaps1.Comune = cmbComune.Text
-            frmMaps1.Indirizzo = txtIndirizzo.Text
             frmMaps1.Civico = ""
             frmMaps1.folder = folderTemp
             AddHandler frmMaps1.aggiorna, AddressOf immaginePronta
         End If
+        frmMaps1.Comune = cmbComune.Text
+        frmMaps1.Indirizzo = txtIndirizzo.Text
         frmMaps1.ShowDialog()
     End Sub
 End Class
