@@ -115,6 +115,7 @@ Public Class clBatteriaAccumulo_Stampa
         GestoreTxtControl.SalvaFile(tx, NomeFile)
 
         listaTemplates = Nothing
+        tx.Dispose()
 
 
         ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -135,6 +136,7 @@ Public Class clBatteriaAccumulo_Stampa
                 frm.Nome = NomeFileFinale
                 frm.NonStampare = Strumenti.Programma.IsProva
                 frm.ShowDialog()
+                frm.Dispose()
                 frm = Nothing
             Else
                 Process.Start(NomeFileFinale)
