@@ -137,14 +137,24 @@ Friend Class clGlobal
             ' photovoltaic one. Any other extension opens nothing and goes straight to Exit.
             If nomeFileOpen.ToLower.EndsWith(".slrx".ToLower) Then
 
+                Err.Clear()
                 Dim frmSolareTermico As New frmSolareTermico_11328_11300(nomeFileOpen, Strumenti.Programma.Nome_db(), Strumenti.Programma.Folder_Progetti(), folderTemp)
-                ' Run blocks until the form closes.
-                Windows.Forms.Application.Run(frmSolareTermico)
+                If frmSolareTermico Is Nothing Then
+                    MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione0)
+                Else
+                    ' Run blocks until the form closes.
+                    Windows.Forms.Application.Run(frmSolareTermico)
+                End If
             Else
                 If nomeFileOpen.ToLower.EndsWith(".slry".ToLower) Then
 
+                    Err.Clear()
                     Dim frmSolareFotovoltaico As New frmSolareFotovoltaico(nomeFileOpen, Strumenti.Programma.Nome_db(), Strumenti.Programma.Folder_Progetti(), folderTemp, Termolog.Solare.frmSolareFotovoltaico.eAvvio.Interno)
-                    Windows.Forms.Application.Run(frmSolareFotovoltaico)
+                    If frmSolareFotovoltaico Is Nothing Then
+                        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione0)
+                    Else
+                        Windows.Forms.Application.Run(frmSolareFotovoltaico)
+                    End If
                 End If
             End If
         Else
