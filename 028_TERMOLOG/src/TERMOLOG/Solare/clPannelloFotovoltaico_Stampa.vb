@@ -13,7 +13,7 @@ Public Class clPannelloFotovoltaico_Stampa
     Public Sub Stampa(apriDOCAllaFine As Boolean)
 
         ' Errors do not stop the sheet. A failed step is skipped and the document is still saved
-        ' and opened with whatever was filled in.
+        ' and opened with whatever was filled in, unless the save itself fails.
         On Error Resume Next
 
         Dim tx As New TXTextControl.TextControl
@@ -134,7 +134,10 @@ Public Class clPannelloFotovoltaico_Stampa
 
         If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
+        Err.Clear()
         GestoreTxtControl.SalvaFile(tx, NomeFile)
+        Dim salvato As Boolean = (Err.Number = 0)
+        tx.Dispose()
 
         listaTemplates = Nothing
 
@@ -142,6 +145,7 @@ Public Class clPannelloFotovoltaico_Stampa
         ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '   apro il documento DOC con la relazione e l'immagine
 
+        If Not salvato Then Exit Sub
         TERMOLOG.Solare.Elementi.clBatteriaAccumulo_Stampa.ApriStampa(apriDOCAllaFine, NomeFile)
     End Sub
 End Class

@@ -16,7 +16,8 @@ Public Class clBatteriaAccumulo_Stampa
     Public Sub Stampa(apriDOCAllaFine As Boolean)
 
         ' Any failing step is skipped and the rest still runs. That covers a missing template, an
-        ' unreadable picture or a failed save, and no error reaches the caller.
+        ' unreadable picture or a failed save (the sheet is then not opened), and no error reaches
+        ' the caller.
         On Error Resume Next
 
         Dim tx As New TXTextControl.TextControl
@@ -112,7 +113,9 @@ Public Class clBatteriaAccumulo_Stampa
         ' Adding "x" to ".doc" gives ".docx".
         If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
+        Err.Clear()
         GestoreTxtControl.SalvaFile(tx, NomeFile)
+        Dim salvato As Boolean = (Err.Number = 0)
 
         listaTemplates = Nothing
         tx.Dispose()
@@ -121,6 +124,7 @@ Public Class clBatteriaAccumulo_Stampa
         ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '   apro il documento DOC con la relazione e l'immagine
 
+        If Not salvato Then Exit Sub
         ApriStampa(apriDOCAllaFine, NomeFile)
     End Sub
 
