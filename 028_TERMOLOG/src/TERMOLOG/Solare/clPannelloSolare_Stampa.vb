@@ -151,7 +151,10 @@ Public Class clPannelloSolare_Stampa
 
         If Strumenti.Programma.StampaConEstensioneDOCX() Then NomeFile &= "x"
 
+        Err.Clear()
         GestoreTxtControl.SalvaFile(tx, NomeFile)
+        Dim salvataggioFallito As Boolean = Err.Number <> 0
+        tx.Dispose()
 
         listaTemplates = Nothing
 
@@ -159,6 +162,7 @@ Public Class clPannelloSolare_Stampa
         ' ''''''''''''''''''''''''''''''''''''''''''''''''''''''
         '   apro il documento DOC con la relazione e l'immagine
 
+        If salvataggioFallito Then Exit Sub
         TERMOLOG.Solare.Elementi.clBatteriaAccumulo_Stampa.ApriStampa(apriDOCAllaFine, NomeFile)
     End Sub
 End Class
