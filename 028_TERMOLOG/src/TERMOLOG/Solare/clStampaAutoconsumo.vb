@@ -105,6 +105,7 @@ Namespace TERMOLOG.Solare
         ''' makes it return False, and only a fixed debug line is written.
         ''' </summary>
         Public Function stampa(ByVal fileFinale As String) As Boolean
+            Dim tot As Syncfusion.DocIO.DLS.WordDocument = Nothing
             Try
 
 
@@ -132,15 +133,15 @@ Namespace TERMOLOG.Solare
                 ' The cover is loaded first and the body appended to it, which fixes the page
                 ' order of the final file. Both intermediate files keep fixed names in folderTemp,
                 ' so two prints sharing that folder overwrite each other's files.
-                Dim tot As Syncfusion.DocIO.DLS.WordDocument = GestoreSyncfusion.CaricaFile(stampaCopertina(folderTemp))
+                tot = GestoreSyncfusion.CaricaFile(stampaCopertina(folderTemp))
                 GestoreSyncfusion.AccodaFile(tot, stampaCorpo(folderTemp), True)
 
                 ' The style is applied to the joined document, after appending, so cover and body
                 ' end up with the same formatting.
                 GestoreSyncfusion.ApplicaStile(tot)
 
-                ' Save is followed by Close and Dispose only on success, since a throw jumps
-                ' straight to the Catch.
+                ' Save is followed by Close and Dispose on success. A throw jumps to the Catch,
+                ' which closes and disposes the joined document as well.
                 tot.Save(fileFinale)
                 tot.Close()
                 tot.Dispose()
@@ -150,6 +151,10 @@ Namespace TERMOLOG.Solare
                 ' The exception object is not recorded. Only the fixed text and the False result
                 ' reach the caller.
                 Debug.WriteLine("Errore di stampa")
+                If tot IsNot Nothing Then
+                    tot.Close()
+                    tot.Dispose()
+                End If
                 stampa = False
             End Try
 
@@ -1374,9 +1379,9 @@ Namespace TERMOLOG.Solare
             End If
 
             ' For example, 1,500 without obstructions and 1,350 with them gives val1 150 and val3
-            ' 1,350, so 1 - 150 / 1,350 = 0.889 and the label reads "88.9 %". val3 of 0 makes the
+            ' 1,350, so 1 - 150 / 1,500 = 0.9 and the label reads "90.0 %". A total of 0 makes the
             ' ratio non-finite, and the label shows that instead of a number.
-            percDifferenza = ((1 - val1 / val3) * 100).ToString("N1") & " %"
+            percDifferenza = ((1 - val1 / (val1 + val3)) * 100).ToString("N1") & " %"
             ' Colours are keyed by slice label. If val1 and val3 round to the same N1 text, the
             ' second Add throws. The error is then skipped and the second slice gets no colour.
             dicPer.Add(list2(0).Key, "'#69A669'")
