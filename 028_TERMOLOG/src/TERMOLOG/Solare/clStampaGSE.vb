@@ -7,9 +7,9 @@ Namespace TERMOLOG.Solare
 Public Class clStampaGSE
 
     Public Shared Function stampaGSE() As String
-        ' Any failing statement is skipped and execution goes on, so the path is returned even if
-        ' the copy, merge or save did not succeed.
-        On Error Resume Next
+        ' Any failing statement raises its error to the caller, so the path is returned only when
+        ' the copy, merge and save succeeded.
+        On Error GoTo 0
         Dim pathFile = Path.Combine(clGlobal.folderTemp, "Fotovoltaico_SSP.doc")
 
         ' Each call starts from a fresh copy of the template in the temp folder. The merge below
