@@ -197,8 +197,12 @@ Public Class ctrSelezionaComputo
         End Select
 
         ' If p could not be loaded, or Tag holds another value, no case assigns the array and the
-        ' list stays empty.
-        If IsNothing(ProgettiOrdinati) Then Exit Sub
+        ' list stays empty; a failed load is reported.
+        If IsNothing(ProgettiOrdinati) Then
+            If IsNothing(p) Then MessageBox.Show("Errore nel caricamento dei progetti")
+            lblCaricamento.Visible = False
+            Exit Sub
+        End If
 
         Dim search As Boolean = Not txtCerca.Text = ""
         Dim cerca As String = Nothing

@@ -240,10 +240,10 @@ Public Class ctrCIC
         Return f
     End Function
     ''' <summary>
-    ''' There are two paths. If the cache file exists, the tree is loaded from it and only
-    ''' re-sorted, and the search text is not applied. Otherwise the tree is built from the service
-    ''' and saved to the file. With nonCaricare True, the project list already in p and both caches
-    ''' are reused, so sorting and searching make no new project request.
+    ''' There are two paths. If the cache file exists and there is no search text, the tree is
+    ''' loaded from it and only re-sorted. Otherwise the tree is built from the service and, when
+    ''' unfiltered, saved to the file. With nonCaricare True, the project list already in p and both
+    ''' caches are reused when present, so sorting and searching make no new project request.
     ''' </summary>
     Private Sub mostra(Optional ByVal nonCaricare As Boolean = False)
         On Error Resume Next
@@ -268,7 +268,7 @@ Public Class ctrCIC
         Dim fileCache As String = nomeFilecache()
 
 
-        If File.Exists(fileCache) Then
+        If File.Exists(fileCache) AndAlso Me.txtCerca.Text = "" Then
             Me.AdvTreeElementi.Load(fileCache)
             Me.ButtonItem1.Checked = False
             Me.ButtonItem2.Checked = False
@@ -306,7 +306,8 @@ Public Class ctrCIC
             End Select
         Else
 
-            If Not nonCaricare Then
+            If Not nonCaricare OrElse IsNothing(Me.p) Then
+                Me.p = Nothing
                 Me.p = Me.t.GetProgetti
                 Me.dizPreventivi.Clear()
                 Me.dizTotali.Clear()
@@ -327,7 +328,12 @@ Public Class ctrCIC
             End Select
 
             ' A Tag outside 0–3 leaves pro as Nothing, and no project is listed.
-            If IsNothing(pro) Then Exit Sub
+            If IsNothing(pro) Then
+                If IsNothing(Me.p) Then MessageBox.Show("Errore nel caricamento dei progetti")
+                Me.AdvTreeElementi.EndUpdate()
+                Me.lblCaricamento.Visible = False
+                Exit Sub
+            End If
             Dim isCerca As Boolean = (Me.txtCerca.Text <> "")
             Dim cerca As String = ""
             If isCerca Then
@@ -444,7 +450,7 @@ Public Class ctrCIC
             Next
             ' The file holds the tree exactly as built here, so later loads reproduce this content
             ' until the cache is cleared.
-            Me.AdvTreeElementi.Save(fileCache)
+            If Me.txtCerca.Text = "" Then Me.AdvTreeElementi.Save(fileCache)
         End If
 
         ' Column 0 takes the width left over, e.g. 727 − 17 (scroll bar) − 100 − 150 − 12 = 448.
@@ -615,6 +621,7 @@ Public Class ctrCIC
         ' Combo contents must be reset before the sums view is shown, so the combo indices match
         ' the new groups.
         recuperaRaggruppatori()
+        mostraSomme()
 
         ' panella
 
@@ -707,8 +714,8 @@ Public Class ctrCIC
     End Function
     ''' <summary>
     ''' Index 0 is "---" and index r+1 is groups.Values(r), the layout mostraSomme relies on.
-    ''' Setting SelectedIndex in code does not raise SelectionChangeCommitted, so the sums tree is
-    ''' rebuilt only when the user picks an entry.
+    ''' Setting SelectedIndex in code does not raise SelectionChangeCommitted, so seleziona rebuilds
+    ''' the sums tree itself after calling this.
     ''' </summary>
     Private Sub recuperaRaggruppatori()
         On Error Resume Next
@@ -843,7 +850,7 @@ Public Class ctrCIC
 
     Private Sub PanelHelp_Paint(sender As Object, e As PaintEventArgs) Handles PanelHelp.Paint
         On Error Resume Next
-        e.Graphics.DrawLine(Pens.Silver, 0, 0, PanelTitolo.Width, 0)
+        e.Graphics.DrawLine(Pens.Silver, 0, 0, PanelHelp.Width, 0)
 
     End Sub
 
