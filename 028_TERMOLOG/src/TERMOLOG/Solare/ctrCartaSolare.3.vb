@@ -192,7 +192,7 @@ Partial Public Class ctrCartaSolare
 
 						If Not p_Poligono Is Nothing Then
 							If p_Poligono.Count > 0 Then
-								If p_TestoPos.BaseShapes.Lines.Count > 3 Then
+								If p_TestoPos.BaseShapes.Lines.Count > 4 Then
 									p_TestoPos.BaseShapes.Lines(4).LeftPoint.Y = p_Oy + Me.p_DeltaY - p_Poligono(p_Poligono.Count - 1).Y * (p_Scala * p_Scalay)
 									p_TestoPos.BaseShapes.Lines(4).RightPoint.Y = p_Oy + Me.p_DeltaY + ly * (p_Scala * p_Scalay)
 									p_TestoPos.BaseShapes.Lines(4).LeftPoint.X = p_Ox + Me.p_DeltaX + p_Poligono(p_Poligono.Count - 1).X * p_Scala
