@@ -286,6 +286,7 @@ Partial Public Class ctrCartaSolare
                         ' Otherwise they become an angle rectangle between the two ray bearings,
                         ' using fixed default sizes of 10.
                         If Not sfondoDaImportare Is Nothing AndAlso sfondoDaImportare.ListaLinee.Length > 0 Then
+                            Err.Clear()
 
                             Dim fed As New frmOstacoloEdificio
                             Dim O As New Archivi.Solare.clOstacolo
@@ -334,8 +335,9 @@ Partial Public Class ctrCartaSolare
                             fed.Opacita = O.Opacità
                             fed.Descrizione = O.Descrizione
                             fed.DescrioneVisibile = O.MostraTesto
-                            If fed.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                                Undo_Push()
+                            If Err.Number <> 0 Then
+                                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+                            ElseIf fed.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
                                 O.Poligono.clear()
                                 Ostacolo_CalcolaPoligonoPerEdificio(O, fed)
@@ -347,17 +349,21 @@ Partial Public Class ctrCartaSolare
                                 O.Poligono.Item(2).X = Math.Round((WW.Math.Vector2D.GetAngle(Line2.Direction, v1) * 180 / Math.PI), 1)
                                 O.Poligono.Item(3).X = Math.Round((WW.Math.Vector2D.GetAngle(Line2.Direction, v1) * 180 / Math.PI), 1)
 
-                                Undo_Push()
-                                O.Opacità = fed.Opacita
-                                O.Descrizione = fed.Descrizione
-                                O.MostraTesto = fed.DescrioneVisibile
+                                If Err.Number <> 0 Then
+                                    MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+                                Else
+                                    Undo_Push()
+                                    O.Opacità = fed.Opacita
+                                    O.Descrizione = fed.Descrizione
+                                    O.MostraTesto = fed.DescrioneVisibile
 
-                                O.Altezza = fed.Altezza
-                                O.Larghezza = fed.Larghezza
-                                O.AngoloSud = fed.Angolo
-                                O.Distanza = fed.Distanza
-                                O.ColoreSfondo = fed.Colore
-                                Ostacoli.Ostacoli.Add(O)
+                                    O.Altezza = fed.Altezza
+                                    O.Larghezza = fed.Larghezza
+                                    O.AngoloSud = fed.Angolo
+                                    O.Distanza = fed.Distanza
+                                    O.ColoreSfondo = fed.Colore
+                                    Ostacoli.Ostacoli.Add(O)
+                                End If
                             End If
 
                         Else
