@@ -324,9 +324,6 @@ Partial Public Class ctrCartaSolare
 
         Dim MaxY As Single
 
-        Dim fontMesi = New Drawing.Font("Tahoma", 2 * p_Scala, FontStyle.Regular)
-        Dim fontOre = New Drawing.Font("Tahoma", 2 * p_Scala, FontStyle.Regular)
-
 
         If p_LFoglio = 0 Or Me.Sole Is Nothing Then Exit Sub
 
@@ -490,8 +487,6 @@ Partial Public Class ctrCartaSolare
         Dim ox1, oy1 As Single
 
         Dim c As Color = System.Drawing.Color.FromArgb(230, 230, 230)
-
-        Dim fontMesi = New Drawing.Font("Tahoma", 2 * p_Scala, FontStyle.Regular)
 
         If p_Scala = 0 Then p_Scala = dove.PaperWidth / p_LFoglio
         ox1 = dove.ClientRectangle.Width / 2 + p_DeltaX
