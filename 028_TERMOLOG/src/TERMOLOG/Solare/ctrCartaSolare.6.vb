@@ -66,8 +66,8 @@ Namespace TERMOLOG.Solare
             If sfondoDaImportare IsNot Nothing Then
                 If sfondoDaImportare.Visibile = False Then
                     ' This returns before the sentinel reset below, so a hidden background yields
-                    ' the raw MaxValue/MinValue bounds, not a zero rectangle.
-                    Return New RectangleF(minX, minY, maxX - minX, maxY - minY)
+                    ' a zero rectangle directly.
+                    Return New RectangleF(0, 0, 0, 0)
                 End If
                 If sfondoDaImportare.IsBMP Then
                     ' A bitmap is centred on the origin: an 800x600 image spans -400..400 by
@@ -203,6 +203,7 @@ Namespace TERMOLOG.Solare
                     gg = gg + Ng(i)
                 Next i
             Else
+                If meseIniziale = meseFinale Then Return giornofinale - giornoiniziale + 1
                 'nella maggior parte dei giorni
                 For i = (meseIniziale + 1) To meseFinale - 1
                     gg = gg + Ng(i)
@@ -315,7 +316,7 @@ Namespace TERMOLOG.Solare
             Handles D2DF.DragDrop
 
             If Strumenti.AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Strumenti.Abilitazione.E_MODULI_DALNOTIX.Solare, True) = False Then Exit Sub
-            Dim info As String() = Split(e.Data.GetData(DataFormats.Text).ToString, "|")
+            Dim info As String() = Split(Convert.ToString(e.Data.GetData(DataFormats.Text)), "|")
             'tento l'apertura del file
             'identificare che tipo di oggetto è: foto, immagine, ragnatela, arco....
 
