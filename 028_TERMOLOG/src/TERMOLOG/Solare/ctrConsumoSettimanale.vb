@@ -250,6 +250,7 @@ Public Class ctrConsumoSettimanale
         On Error Resume Next
         'controllo che non sia una cella dell'header
         If e.RowIndex < 1 OrElse e.RowIndex > 7 Then Exit Sub
+        If e.ColIndex < 2 OrElse e.ColIndex > 25 Then Exit Sub
 
         If gridConsumi(e.RowIndex, e.ColIndex).Text = "" Then
             gridConsumi(e.RowIndex, e.ColIndex).Text = "●"
