@@ -133,6 +133,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
             If oldvalore > 1 Then
                 If MsgBox("Attenzione, il numero di unità è cambiato. Vuoi continuare?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.ATTENZIONE) = MsgBoxResult.No Then
                     txtNumUnita.Value = oldvalore
+                    impiantoSolareF.NumUnita = oldvalore
                     Exit Sub
                 End If
             End If
@@ -144,6 +145,7 @@ Partial Public Class ctrDatiProgettoFotovoltaico
         Dim frmCondo As New frmCondominio
         frmCondo.foldertemp = folderTemp
         frmCondo.ShowDialog()
+        frmCondo.Dispose()
         ' The editor can change the apartment count, so the control is reloaded from it
         ' afterwards.
         oldvalore = impiantoSolareF.Condominio.Edifici.NrAppartamenti
