@@ -23,7 +23,7 @@ Public Class ctrDatiProgettoTermico
     Public MaiCercato As Boolean
     Private p_Provincia As String
     Private pEsci As Boolean
-    Private frmMaps1 As New frmMaps("")
+    Private frmMaps1 As frmMaps
 #Region "proprieta"
     Public ReadOnly Property Comune As String
         Get
@@ -252,9 +252,14 @@ Public Class ctrDatiProgettoTermico
         CtrImmagine1.NomeImmagine = impiantoSolareT.FotoImpiantoSolare
 
         ' With soloQuello True, a single match selects index 0. That raises
-        ' cmbComune_SelectedIndexChanged, which sets the province and replaces the coordinates
-        ' loaded above with the archive values.
+        ' cmbComune_SelectedIndexChanged, which sets the province and the archive coordinates.
+        ' Stored coordinates are then shown again; a new project has none (0, 0) and keeps the
+        ' archive ones.
         Me.Comune_Cerca(Me.cmbComune.Text, True)
+        If impiantoSolareT.Latitudine <> 0 Or impiantoSolareT.Longitudine <> 0 Then
+            txtCoordinateGISLat.Text = Math.Round(impiantoSolareT.Latitudine, 6)
+            txtCoordinateGISLon.Text = Math.Round(impiantoSolareT.Longitudine, 6)
+        End If
 
     End Sub
     Public Function Registra() As Boolean
@@ -476,6 +481,7 @@ Public Class ctrDatiProgettoTermico
             frm.Civico = ""
             frm.folder = folderTemp
             AddHandler frm.aggiorna, AddressOf immaginePronta
+            frmMaps1 = frm
         End If
         frmMaps1.ShowDialog()
     End Sub
