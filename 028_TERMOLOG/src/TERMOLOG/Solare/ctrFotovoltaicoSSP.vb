@@ -414,6 +414,7 @@ Public Class ctrFotovoltaicoSSP
         impiantoSolareF.ScambioSulPosto.Autoconsumo = txtAutoconsumo.Text
         MostraCarichi()
         calcola()
+        Registra()
         DataGridViewX1.DataSource = pDataTableGen
         DataGridViewX2.DataSource = pDataTablePrz
         DataGridViewX3.DataSource = pDataTableVal
