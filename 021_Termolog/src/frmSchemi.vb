@@ -441,7 +441,9 @@ Public Class frmSchemi
                 If FBD.ShowDialog <> DialogResult.OK Then Exit Sub
 
                 For Each s In daScaricare
+                    Err.Clear()
                     File.Copy(s, Path.Combine(FBD.SelectedPath, Path.GetFileName(s)), True)
+                    If Err.Number <> 0 Then MsgBox(My.Resources.schIdr_Il_file_richiesto_non_e_disponibile & " " & Path.GetFileName(s), MsgBoxStyle.Information, My.Resources.Attenzione)
                 Next
             End Using
 

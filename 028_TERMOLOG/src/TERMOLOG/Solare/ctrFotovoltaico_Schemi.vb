@@ -538,9 +538,14 @@ Public Class ctrFotovoltaico_Schemi
                 flb.SelectedPath = Programma.Folder_Progetti()
                 If flb.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     For Each elem In elementiDaScaricare
+                        Err.Clear()
                         IO.File.Copy(elem,
                                      Path.Combine(flb.SelectedPath, Path.GetFileName(elem)),
                                      True)
+                        If Err.Number <> 0 Then
+                            MsgBox("Impossibile copiare il file " & Path.GetFileName(elem), MsgBoxStyle.Information, My.Resources.ATTENZIONE)
+                            Err.Clear()
+                        End If
                     Next
                 End If
             End Using
@@ -725,18 +730,20 @@ Public Class ctrFotovoltaico_Schemi
     End Sub
 
     ''' <summary>
-    ''' This runs on the worker thread. The old index is deleted before downloading, so a failed
-    ''' download leaves no indice.txt. The error stays in e.Error, which the completed handler does
-    ''' not read, and leggiTXTIndice then keeps the previous dictionaries.
+    ''' This runs on the worker thread. The index is downloaded to a temporary file and replaces the
+    ''' old one only on success, so a failed download keeps the previous indice.txt. The error stays
+    ''' in e.Error, which the completed handler reports.
     ''' </summary>
     Private Sub BGWorkerDLIndice_DoWork(sender As Object, e As DoWorkEventArgs)
 
         Dim wcl As New Net.WebClient
         Dim dove As String = Path.Combine(percorsoSchemi, "indice.txt")
+        Dim doveTemp As String = dove & ".tmp"
+        wcl.DownloadFile(URILista, doveTemp)
         If File.Exists(dove) Then
             File.Delete(dove)
         End If
-        wcl.DownloadFile(URILista, dove)
+        File.Move(doveTemp, dove)
 
     End Sub
 
@@ -746,6 +753,9 @@ Public Class ctrFotovoltaico_Schemi
     ''' </summary>
     Private Sub BGWorkerDLIndice_Completed(sender As Object, e As RunWorkerCompletedEventArgs)
 
+        If e.Error IsNot Nothing Then
+            MsgBox("Non è possibile scaricare l'elenco degli schemi", MsgBoxStyle.Information, My.Resources.ATTENZIONE)
+        End If
         leggiTXTIndice()
         mostra()
 
