@@ -191,6 +191,8 @@ Public Class ctrOstacolo
             gridSezione.Visible = False
         End If
 
+        Modificato = False
+
     End Sub
 
     Public Sub Registra()
