@@ -55,6 +55,7 @@ Public Class ctrPannelli
             Case 3
                 ' Only the azimuth and tilt columns get a popup; the field is replaced so that the
                 ' next cell move hides this one.
+                SuperToolTip1.Dispose()
                 SuperToolTip1 = New Syncfusion.Windows.Forms.Tools.SuperToolTip()
                 Dim tooltipinfo1 As Syncfusion.Windows.Forms.Tools.ToolTipInfo = New Syncfusion.Windows.Forms.Tools.ToolTipInfo()
                 tooltipinfo1.BackColor = Color.White
@@ -65,6 +66,7 @@ Public Class ctrPannelli
                 tooltipinfo1.Body.Image = My.Resources.Resources._24_orienta
                 SuperToolTip1.Show(tooltipinfo1, puntoMostra)
             Case 4
+                SuperToolTip1.Dispose()
                 SuperToolTip1 = New Syncfusion.Windows.Forms.Tools.SuperToolTip()
                 Dim tooltipinfo1 As Syncfusion.Windows.Forms.Tools.ToolTipInfo = New Syncfusion.Windows.Forms.Tools.ToolTipInfo()
                 tooltipinfo1.BackColor = Color.White
@@ -217,8 +219,8 @@ Public Class ctrPannelli
             Me.gridPannelli(i, 1).CellValue = CInt(valore)
             somma += CInt(valore)
         Next
-        If valore > somma Then
-            Me.gridPannelli(Me.gridPannelli.RowCount, 1).CellValue += 1
+        If valore * Me.gridPannelli.RowCount > somma Then
+            Me.gridPannelli(Me.gridPannelli.RowCount, 1).CellValue += CInt(valore * Me.gridPannelli.RowCount - somma)
         End If
         RaiseEvent PanelChanged(Me, New EventArgs)
 
