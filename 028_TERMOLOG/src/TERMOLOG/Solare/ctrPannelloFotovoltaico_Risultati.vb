@@ -342,7 +342,7 @@ Public Class ctrPannelloFotovoltaico_Risultati
                 End Select
 
                 gridMensile.Item(i, j).CellValue = Stringa_Valore
-                gridMensile.Item(i, j).CellTipText = (gridMensile.Item(13 + j, 2).Text & (": " & gridMensile.Item(i, 1).Text))
+                gridMensile.Item(i, j).CellTipText = (gridMensile.Item(0, j).Text & (": " & gridMensile.Item(i, 1).Text))
 
             Next
 
@@ -508,7 +508,7 @@ Public Class ctrPannelloFotovoltaico_Risultati
         Dim Fattore3_6 As Double = 3.6 * coeff_Um
         Dim f_row As Integer = 1
 
-        gridRisultati.Item(f_row, 2).CellValue = Format(pIstanzaSolare.Hh_TOTALE * coeff_Um, "#,##0.0")
+        gridRisultati.Item(f_row, 2).CellValue = Format(pIstanzaSolare.Hh_TOTALE * Fattore3_6, "#,##0.0")
         f_row += 1
         gridRisultati.Item(f_row, 2).CellValue = Format(pIstanzaSolare.Sole.H_MM_SenzaOstruzioni_TOTALE * coeff_Um, "#,##0.0")
         f_row += 1
@@ -537,6 +537,9 @@ Public Class ctrPannelloFotovoltaico_Risultati
 
         ' The tiles are built anew on every call. Clearing the panels first keeps one set per
         ' panel.
+        For Each vecchio As ctrValore In New ctrValore() {CtrValore1, CtrValore2, CtrValore3, CtrValore4, CtrValore5, CtrValore6, CtrValore7, CtrValore8}
+            If vecchio IsNot Nothing Then vecchio.Dispose()
+        Next
         CtrValore1 = New ctrValore()
         CtrValore2 = New ctrValore()
         CtrValore3 = New ctrValore()
@@ -1080,9 +1083,9 @@ Public Class ctrPannelloFotovoltaico_Risultati
             CategorieEtichetta.Add(New KeyValuePair(Of String, Double)("Frazione ombreggiata", RadiazioneOmbreggiata))
         End If
 
-        ' The ratio is shaded over free radiation. For example, 1000 without and 800 with
-        ' obstructions give 200 / 800 and a title of 75.0 %.
-        Titolo = ((1 - RadiazioneOmbreggiata / RadiazioneLibera) * 100).ToString("N1") & " %"
+        ' The ratio is shaded over total radiation. For example, 1000 without and 800 with
+        ' obstructions give 200 / 1000 and a title of 80.0 %.
+        Titolo = ((1 - RadiazioneOmbreggiata / (RadiazioneOmbreggiata + RadiazioneLibera)) * 100).ToString("N1") & " %"
 
         Serie.Add(CategorieEtichetta(0).Key, "'#69A669'")
         If RadiazioneOmbreggiata > 0 Then
