@@ -166,8 +166,8 @@ Public Class ctrWizardFotovoltaico
                     ctrWizStep4 = New ctrWizardFotovoltaico_Passo4
                     ctrWizStep4.CreateControl()
                     ctrWizStep4.Dock = DockStyle.Fill
-                    ctrWizStep4.BringToFront()
                     Me.Controls.Add(ctrWizStep4)
+                    ctrWizStep4.BringToFront()
                 Else
                     ctrWizStep4.Visible = True
                 End If
