@@ -6,8 +6,8 @@ Public Class Issue65aTests
 
     ' The dialog opens (its table of temperatures and efficiencies had no column count, and Mono's layout threw in its
     ' constructor): 120 m2 of apartments in the 50-200 m2 band typed in and confirmed give the monthly table, with the
-    ' calculated need chosen, Vw = 1.067 * 120 + 36.67 l/day at 40 - 15 °C, through ηer 0.95 and ηd 0.893, in January
-    ' 1.162 * Vw * 25 * 31 / 1000 / 0.95 / 0.893 = 174.8 kWh.
+    ' calculated need chosen, Vw = 1.067 * 120 + 36.67 l/day at 40 - 15 °C, through ηer 0.95 and ηd 0.926 (a new
+    ' project's system type 1), in January 1.162 * Vw * 25 * 31 / 1000 / 0.95 / 0.926 = 168.6 kWh.
     <Fact>
     Public Sub FabbisogniDialogFillsTheMonthlyTable()
         Dim cartella = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "solare_" & Guid.NewGuid().ToString("N"))).FullName
@@ -35,7 +35,7 @@ Public Class Issue65aTests
                 f.GetType().GetMethod("btnPannello_Fabbisogni_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
                 Assert.True(aperto)
                 Dim tabella = CType(campo(f, "CtrDatiAnnualiACS1"), ctrDatiAnnuali)
-                Dim atteso = 1.162 * (1.067 * 120 + 36.67) * 25 * 31 / 1000 / 0.95 / 0.893
+                Dim atteso = 1.162 * (1.067 * 120 + 36.67) * 25 * 31 / 1000 / 0.95 / 0.926
                 Assert.Equal(atteso, tabella.Valori(0), 1)
             End Using
         Finally

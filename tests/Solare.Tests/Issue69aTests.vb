@@ -7,8 +7,8 @@ Public Class Issue69aTests
     ' E.2, "Nuova attività", then the activity cell is clicked where the code puts the activity column (what the grid's
     ' width leaves beside the 200 + 50 px of the other two) and "Centri benessere" picked from the list it drops down
     ' (its description follows), its Nu cell 10 guests, OK:
-    ' Vw = 200 l/day * 10 at 40 - 15 °C, through ηer 0.95 and ηd 0.893, in January
-    ' 1.162 * 2000 * 25 * 31 / 1000 / 0.95 / 0.893 = 2123.1 kWh. The activity column was 5 px wide (sized from the grid
+    ' Vw = 200 l/day * 10 at 40 - 15 °C, through ηer 0.95 and ηd 0.926 (a new project's system type 1), in January
+    ' 1.162 * 2000 * 25 * 31 / 1000 / 0.95 / 0.926 = 2047.4 kWh. The activity column was 5 px wide (sized from the grid
     ' before it had its size), so the click fell in the description column and the need stayed the offices' 0; and the
     ' grid stand-in showed the ChoiceList cell as a plain text box, whose list never dropped down.
     <Fact>
@@ -72,7 +72,7 @@ Public Class Issue69aTests
                 Assert.True(aperto)
                 Assert.Equal("Numero di ospiti", descrizione)
                 Dim tabella = CType(campo(f, "CtrDatiAnnualiACS1"), ctrDatiAnnuali)
-                Dim atteso = 1.162 * 200 * 10 * 25 * 31 / 1000 / 0.95 / 0.893
+                Dim atteso = 1.162 * 200 * 10 * 25 * 31 / 1000 / 0.95 / 0.926
                 Assert.Equal(atteso, tabella.Valori(0), 1)
             End Using
         Finally

@@ -794,6 +794,9 @@ ByVal e As KeyPressEventArgs) Handles GridAcs_2008.CurrentCellKeyPress
 
         Pannelli_TetaO()
         CaricaComboTipologiaACS()
+        cmbTipologiaSistemaACS.SelectedIndex = IstanzaSolare.TipologiaSistema
+        ' A file without EtaW_d reads 0: the value computed for the system type stays.
+        If IstanzaSolare.EtaW_d <> 0 Then txtEtaW_d.Text = Format(IstanzaSolare.EtaW_d, "#,##0.000")
     End Sub
 #End Region
 
