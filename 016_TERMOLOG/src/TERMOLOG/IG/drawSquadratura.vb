@@ -582,7 +582,7 @@ Public Class drawSquadratura
 
                 ' x advances in two half-steps around each text, so over a row it moves by the sum
                 ' of the scaled widths it reads.
-                x += p_tabella.ColWidths(col - 1) * DimCell / 2
+                x += p_tabella.ColWidths(col) * DimCell / 2
 
                 Dim f As New StringFormat
                 ' A grid alignment other than Center, Left or Right leaves the StringFormat
@@ -600,7 +600,7 @@ Public Class drawSquadratura
                 dt = New D2DText(p_tabella(r, col).Text, FTab, New D2DPoint(x, y, dpd), f, pDesignPattern)
                 mShapes.Add(dt)
 
-                x += p_tabella.ColWidths(col - 1) * DimCell / 2
+                x += p_tabella.ColWidths(col) * DimCell / 2
 
             Next
             Altezza += p_tabella.RowHeights(r) * DimRow

@@ -265,7 +265,7 @@ Public Class frmAnteprima
                 For mCols = 1 To Tabella.ColCount
                     ' X advances half a width before the text and half after, so each text is
                     ' anchored midway through its advance.
-                    x = x + (Tabella.ColWidths(mCols - 1) * mScalaX) / 2
+                    x = x + (Tabella.ColWidths(mCols) * mScalaX) / 2
 
                     Dim Sf As New StringFormat
 
@@ -285,9 +285,9 @@ Public Class frmAnteprima
 
                     Dim dTesto = New XCAD2D.D2D.Entities.D2DText(Tabella.Item(mRows, mCols).Text, mfont, New XCAD2D.D2D.Entities.D2DPoint(x, y, mPattern), Sf, mPatternCar)
                     mShapes.Add(dTesto)
-                    x = x + Tabella.ColWidths(mCols - 1) * mScalaX / 2
+                    x = x + Tabella.ColWidths(mCols) * mScalaX / 2
                 Next
-                y = y + Tabella.RowHeights(mRows) * mScalaY
+                y = y + Tabella.RowHeights(mRows) * mScalaY / 2
                 H = H + (Tabella.RowHeights(mRows) * mScalaY)
             Next
 
