@@ -71,6 +71,11 @@ Public Class frmArchivioPannelloFotovoltaico
         On Error Resume Next
         If controlliCampi() = False Then Exit Sub
         Registra()
+        ' The write returns 0 when the record could not be saved.
+        If p_Id = 0 Then
+            MsgBox("Errore nella registrazione del pannello.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Resources.Attenzione0)
+            Exit Sub
+        End If
         If TERMOLOG.Strumenti.Programma.isLogical() Then
 
             ' The upload runs after the local write, so it sends the values just saved.
@@ -240,6 +245,17 @@ Public Class frmArchivioPannelloFotovoltaico
             Return False
         End If
 
+        ' As the cost, an empty weight, size, NOCT, K1 or tilt is saved as zero and other text is
+        ' refused.
+        For Each txt As TextBox In {txtPeso, txtBase, txtAltezza, txtNOCT, txtK1, txtIncMin, txtIncMax}
+            If txt.Text = "" Then
+                txt.Text = "0"
+            ElseIf Not IsNumeric(txt.Text) Then
+                MsgBox("Inserire un valore numerico.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Resources.Attenzione0)
+                txt.Focus()
+                Return False
+            End If
+        Next
 
         Return True
     End Function
