@@ -125,7 +125,10 @@ Public Class frmArchivioPannelloSolare
         ' Registra runs only after every check passes. controlliCampi also writes a formatted 0
         ' into empty numeric fields before they are saved.
         If controlliCampi() = False Then Exit Sub
-        Registra()
+        If Not Registra() Then
+            MsgBox("Il pannello non è stato registrato nell'archivio.", MsgBoxStyle.Exclamation, My.Resources.ATTENZIONE)
+            Exit Sub
+        End If
 
         ' Upload comes after Registra so istanza already carries its id and GUID.
         If Programma.isLogical() Then
@@ -253,7 +256,7 @@ Public Class frmArchivioPannelloSolare
     ''' Copies the fields into istanza and writes it. Numeric text is converted implicitly with the
     ''' current culture, so controlliCampi must have passed first.
     ''' </summary>
-    Private Sub Registra()
+    Private Function Registra() As Boolean
         On Error Resume Next
 
         If istanza Is Nothing Then
@@ -302,14 +305,18 @@ Public Class frmArchivioPannelloSolare
             istanza.GUID = System.Guid.NewGuid().ToString
         End If
 
-        istanza.writeOnDB(Nothing, False, False)
+        ' writeOnDB catches its own errors and gives 0 when nothing was written; the dialog then
+        ' stays open.
+        Dim idScritto As Integer = istanza.writeOnDB(Nothing, False, False)
+        If idScritto = 0 Then Return False
 
         ' From here on the dialog refers to the saved record, and idStruttura returns its id.
         p_Id = istanza.idDB
 
         Me.Text = My.Resources.Archivio_pannelli_solari_termi0
 
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' Checks the fields in a fixed order and stops at the first failure, bringing a tab to the
@@ -527,11 +534,28 @@ Public Class frmArchivioPannelloSolare
                 Exit Function
             End If
 
+            If campoNumerico(txtIAM) = False Then Exit Function
+            If campoNumerico(txtIncMin) = False Then Exit Function
+            If campoNumerico(txtIncMax) = False Then Exit Function
+
             Ritorno = True
 
         End If
 
         Return Ritorno
+    End Function
+
+    Private Function campoNumerico(ByVal txt As TextBox) As Boolean
+        If txt.Text = "" Then txt.Text = "0"
+        If IsNumeric(txt.Text) Then Return True
+        MsgBox("Inserire un valore numerico", MsgBoxStyle.Information, My.Resources.Attenzione0)
+        Dim c As Control = txt.Parent
+        Do While c IsNot Nothing AndAlso Not TypeOf c Is TabPage
+            c = c.Parent
+        Loop
+        If c IsNot Nothing Then TabControl1.SelectedTab = CType(c, TabPage)
+        txt.Focus()
+        Return False
     End Function
 
     Private Sub frm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
@@ -587,10 +611,14 @@ Public Class frmArchivioPannelloSolare
 
         OFD.DefaultExt = "*.jpg"
         OFD.Filter = "Immagine *.jpg|*.jpg|*.bmp|*.bmp|*.gif|*.gif|*.wmf|*.wmf"
-        ' Both values come from the brochure path: Tag holds the full path and Text its display
-        ' form.
-        OFD.InitialDirectory = txtDepliant.Tag
-        OFD.FileName = txtDepliant.Text
+        ' Both values come from the full brochure path held in Tag.
+        Dim percorso As String = CStr(txtDepliant.Tag)
+        OFD.InitialDirectory = ""
+        OFD.FileName = ""
+        If Not String.IsNullOrEmpty(percorso) Then
+            OFD.InitialDirectory = System.IO.Path.GetDirectoryName(percorso)
+            OFD.FileName = System.IO.Path.GetFileName(percorso)
+        End If
 
         If OFD.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Tag keeps the full path for saving; only the displayed text is shortened.
