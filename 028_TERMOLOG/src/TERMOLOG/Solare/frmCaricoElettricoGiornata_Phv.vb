@@ -31,6 +31,7 @@ Public Class frmCaricoElettricoGiornata_Phv
             ListView.Refresh()
             Me.AggiornaTotale()
         End If
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -80,12 +81,13 @@ Public Class frmCaricoElettricoGiornata_Phv
             item.SubItems.Add(Format(frm.UtenzaCorrente.Potenza, "#,##0.0"))
             item.SubItems.Add(Format(frm.UtenzaCorrente.Durata, "#,##0.0"))
             item.SubItems.Add(Format(frm.UtenzaCorrente.NggUtilizzo, "0"))
-            item.SubItems.Add(Format(frm.UtenzaCorrente.Energia, "#,##0.0"))
+            item.SubItems.Add(Format(frm.UtenzaCorrente.Energia, "#,##0.00"))
             ListView.EndUpdate()
             ListView.Refresh()
             Me.AggiornaTotale()
 
         End If
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -222,6 +224,7 @@ Public Class frmCaricoElettricoGiornata_Phv
         If MsgBox(My.Resources.Sei_sicuro_di_voler_eliminare_ & item.Text & "'?", MsgBoxStyle.Information Or MsgBoxStyle.YesNo, "TERMOLOG") = MsgBoxResult.Yes Then
             ListView.Items.Remove(item)
             ListView.Refresh()
+            Me.AggiornaTotale()
         End If
 
     End Sub
