@@ -56,6 +56,7 @@ Partial Public Class frmSolareFotovoltaico
       If frmView.idSelezionato > 0 Then
         ctrWizardFotovoltaico_Passo2.SettaCombo(Me.cmbBatteria, frmView.idSelezionato)
       End If
+      frmView.Dispose()
       frmView = Nothing
     End Sub
     Public Sub Batteria_Nuova()
@@ -328,6 +329,7 @@ Partial Public Class frmSolareFotovoltaico
         Me.TabCalcolo.RaiseClick()
 
       End If
+      f.Dispose()
 
     End Sub
     Private Sub FlowLayoutPanel1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles FlowLayoutPanelCartaSolare.Paint

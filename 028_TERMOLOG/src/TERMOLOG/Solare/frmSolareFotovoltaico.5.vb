@@ -285,6 +285,7 @@ Partial Public Class frmSolareFotovoltaico
 
             If frmview2.idSelezionato <> 0 Then ctrWizardFotovoltaico_Passo2.SettaCombo(cmbBatteria, frmview2.idSelezionato)
 
+            frmview2.Dispose()
             frmview2 = Nothing
 
         Else
