@@ -92,7 +92,7 @@ Partial Public Class frmSolareFotovoltaico
     End Sub
 
     Private Sub btnTop_Apri_Click(sender As System.Object, e As System.EventArgs) Handles btnTop_Apri.Click
-        IO_Carica("")
+        If IO_Carica("") Then pProgettoAperto = True
     End Sub
 
     Private Sub btnPannello_Fabbisogni_Click(sender As System.Object, e As System.EventArgs) Handles btnFAbbisogniElettrici_Wizard.Click
@@ -170,6 +170,9 @@ Partial Public Class frmSolareFotovoltaico
         If PropostaNumFile < gridPannelli.RowCount Then
             Dim rs As MsgBoxResult = MsgBox(My.Resources.I_dati_di_alcuni_pannelli_sara, 36, My.Resources.Attenzione0)
             If rs = MsgBoxResult.No Then
+                Me.cmbNumFile.Tag = "A"
+                Me.cmbNumFile.Text = CStr(Me.gridPannelli.RowCount)
+                Me.cmbNumFile.Tag = ""
                 Exit Sub
             End If
         End If
@@ -182,8 +185,8 @@ Partial Public Class frmSolareFotovoltaico
 
         Dim i As Integer
         ' Each row, including rows just added, is brought to usable values. Count and area default
-        ' to 1 and may not go below 1, azimuth defaults to 0, and tilt defaults to 0 and may not
-        ' be negative.
+        ' to 1; count may not go below 1 and area must be positive. Azimuth defaults to 0, and tilt
+        ' defaults to 0 and may not be negative.
         For i = 1 To Me.gridPannelli.RowCount
 
             If Me.gridPannelli(i, 1).Text = "" Then
@@ -203,7 +206,7 @@ Partial Public Class frmSolareFotovoltaico
             If Not CType(IsNumeric(Me.gridPannelli(i, 2).Text), Boolean) Then
                 Me.gridPannelli(i, 2).CellValue = 1
             End If
-            If CType(Me.gridPannelli(i, 2).Text, Integer) < 1 Then
+            If CType(Me.gridPannelli(i, 2).Text, Double) <= 0 Then
                 Me.gridPannelli(i, 2).CellValue = 1
             End If
 
@@ -261,11 +264,11 @@ Partial Public Class frmSolareFotovoltaico
 
                 e.Handled = True
                 Dim currentRenderer As Syncfusion.Windows.Forms.Grid.GridTextBoxCellRenderer = CType(CType(Me.gridPannelli.CurrentCell.Renderer, Object), Syncfusion.Windows.Forms.Grid.GridTextBoxCellRenderer)
-                ' The separator is always appended at the end of the cell text, not at the caret,
-                ' and the caret is then moved to the end to match.
-                currentRenderer.ControlText = currentRenderer.ControlText & Trim(Mid(CType(1.1, String), 2, 1))
-                currentRenderer.TextBox.SelectionStart = currentRenderer.TextBox.TextLength
-                currentRenderer.TextBox.SelectionLength = 1
+                ' The separator takes the place of the selected text, at the caret.
+                Dim pos As Integer = currentRenderer.TextBox.SelectionStart
+                currentRenderer.ControlText = currentRenderer.ControlText.Remove(pos, currentRenderer.TextBox.SelectionLength).Insert(pos, Trim(Mid(CType(1.1, String), 2, 1)))
+                currentRenderer.TextBox.SelectionStart = pos + 1
+                currentRenderer.TextBox.SelectionLength = 0
             End If
         End If
 
