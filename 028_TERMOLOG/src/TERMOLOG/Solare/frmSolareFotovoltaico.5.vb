@@ -147,12 +147,12 @@ Partial Public Class frmSolareFotovoltaico
         cartaSolare_Init()
 
         ' Obstacles from the 3D view replace the 2D list rather than adding to it. With an empty
-        ' 3D list the 2D list is cleared but Aggiorna is not called.
+        ' 3D list the 2D list is cleared and the chart is redrawn.
         If Not IsNothing(ctrCartaSolare1) AndAlso Not IsNothing(ctrCartaSolare1.Ostacoli) Then ctrCartaSolare1.Ostacoli.Ostacoli.Clear()
         If Not IsNothing(ctr3D.ostacoli) AndAlso ctr3D.ostacoli.Count > 0 Then
             If Not IsNothing(ctrCartaSolare1) AndAlso Not IsNothing(ctrCartaSolare1.Ostacoli) Then ctrCartaSolare1.Ostacoli.Ostacoli.AddRange(ctr3D.ostacoli)
-            ctrCartaSolare1.Aggiorna()
         End If
+        If Not IsNothing(ctrCartaSolare1) Then ctrCartaSolare1.Aggiorna()
     End Sub
 
     Private Sub btnHeatMapAggiorna_Click(sender As Object, e As EventArgs) Handles btnHeatMapAggiorna.Click
@@ -195,10 +195,6 @@ Partial Public Class frmSolareFotovoltaico
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         On Error Resume Next
 
-        ' The queue is cleared as the run starts. A town chosen during this run is stored again by
-        ' CambiatoComune, and RunWorkerCompleted then restarts the worker for it.
-        pLastComuneInCoda = String.Empty
-
         Dim ComuneKey As String = e.Argument.ToString
 
         ' If the local database has no climate data for the town, it is recalculated silently
@@ -207,14 +203,15 @@ Partial Public Class frmSolareFotovoltaico
 
         ' Reloading is skipped when the key matches the last completed town, which avoids
         ' importing the same climate data twice into the hourly engine.
+        Dim caricato As Boolean = True
         If Me.pLastComune <> ComuneKey Then
-            pComuneCorrente.RetrieveFromDb(ComuneKey, Programma.Nome_db, Nothing)
+            caricato = pComuneCorrente.RetrieveFromDb(ComuneKey, Programma.Nome_db, Nothing)
             pMotoreOrario.ImportaDatiClimatici(pComuneCorrente, True)
         End If
 
-        ' The key is returned so RunWorkerCompleted can record it as the last loaded town and
-        ' compare it with the queue.
-        e.Result = ComuneKey
+        ' The key is returned only when the town was read, so RunWorkerCompleted can record it as
+        ' the last loaded town and compare it with the queue. After a failure the town is loaded again.
+        If caricato AndAlso Err.Number = 0 Then e.Result = ComuneKey Else e.Result = String.Empty
 
     End Sub
 
@@ -223,14 +220,20 @@ Partial Public Class frmSolareFotovoltaico
 
         pLastComune = CStr(e.Result)
 
+        ' The queue is taken and cleared here, on the UI thread, so a town chosen during a run is
+        ' never lost.
+        Dim comuneInCoda As String = pLastComuneInCoda
+        pLastComuneInCoda = String.Empty
+
         ' The worker restarts only if a different town is queued. If the queued town equals the
         ' one just loaded, the map is drawn instead of repeating the lookup.
-        If Not String.IsNullOrEmpty(pLastComuneInCoda) AndAlso pLastComune <> pLastComuneInCoda Then
-            BackgroundWorker1.RunWorkerAsync(pLastComuneInCoda)
+        If Not String.IsNullOrEmpty(comuneInCoda) AndAlso pLastComune <> comuneInCoda Then
+            BackgroundWorker1.RunWorkerAsync(comuneInCoda)
         Else
 
             ' Row 0 holds direct and row 1 diffuse horizontal irradiation. The column is the month
             ' number, and the 12-item arrays are zero-based, so column 3 (March) reads index 2.
+            If Tabella IsNot Nothing Then Tabella.Dispose()
             Tabella = New Syncfusion.Windows.Forms.Grid.GridControl
             Tabella.RowCount = 2
             Tabella.ColCount = 12
@@ -558,6 +561,7 @@ Partial Public Class frmSolareFotovoltaico
             End If
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.ATTENZIONE)
         Finally
             mostraNascondiAttendere(False)
         End Try
@@ -565,6 +569,8 @@ Partial Public Class frmSolareFotovoltaico
 
     Private Sub btnBonus_DettagliAutoconsumo_Click(sender As Object, e As EventArgs) Handles btnBonus_DettagliAutoconsumo.Click
         'lavora solo su file di excel
+        Dim excelEngine1New As Syncfusion.XlsIO.ExcelEngine = Nothing
+        Dim book As IWorkbook = Nothing
         Try
             abilitazione_ControllaPresenzaChiaveNelProgramma()
             If Not Me.TestDemo Then Exit Sub
@@ -575,12 +581,12 @@ Partial Public Class frmSolareFotovoltaico
             ' the projects folder under a fixed name.
             If Not String.IsNullOrEmpty(pNomeFileCorrente) Then pathFileSalvare = CambiaEstensione(pNomeFileCorrente, ".xlsx", "_autoconsumo_collettivo")
 
-            Dim excelEngine1New As New Syncfusion.XlsIO.ExcelEngine()
+            excelEngine1New = New Syncfusion.XlsIO.ExcelEngine()
             Dim xls = excelEngine1New.Excel
             xls.DefaultVersion = Syncfusion.XlsIO.ExcelVersion.Xlsx
             ' One worksheet per month, named by MonthName in the current culture. The month number
             ' passed to the export is 1-based, with 1 for January.
-            Dim book As IWorkbook = xls.Workbooks.Create(12)
+            book = xls.Workbooks.Create(12)
             Dim foglio As IWorksheet = Nothing
 
             For i = 1 To 12
@@ -594,12 +600,16 @@ Partial Public Class frmSolareFotovoltaico
             book.Close()
             book = Nothing
             excelEngine1New.Dispose()
+            excelEngine1New = Nothing
             xls = Nothing
 
             If System.IO.File.Exists(pathFileSalvare) AndAlso MsgBox(My.Resources.Resources.Vuoi_aprire_il_file_appena_esp, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.ATTENZIONE) = MsgBoxResult.Yes Then Process.Start(pathFileSalvare)
 
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
+            If book IsNot Nothing Then book.Close()
+            If excelEngine1New IsNot Nothing Then excelEngine1New.Dispose()
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.ATTENZIONE)
         End Try
     End Sub
 
