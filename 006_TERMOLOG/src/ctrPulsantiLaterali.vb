@@ -1227,6 +1227,11 @@ Public Class ctrPulsantiLaterali
             If modo Then
 
                 Dim proxyPers As New System.Net.WebProxy(servername)
+                If IsNumeric(porta) AndAlso proxyPers.Address IsNot Nothing Then
+                    Dim ub As New UriBuilder(proxyPers.Address)
+                    ub.Port = CInt(porta)
+                    proxyPers.Address = ub.Uri
+                End If
 
                 If String.IsNullOrEmpty(utente) Then
                     proxyPers.UseDefaultCredentials = True

@@ -71,6 +71,11 @@ Namespace Global.TERMOLOG.Archivi
                     Call Abilitazione.Cloud_CaricaInfoLogin(pmgspwd, "", puseproxy, pInd, pusr, pdom, Puspwd, "")
                     If puseproxy = True Then
                         Dim myWebProxy As New System.Net.WebProxy(pInd)
+                        If IsNumeric(pusr) AndAlso myWebProxy.Address IsNot Nothing Then
+                            Dim ub As New UriBuilder(myWebProxy.Address)
+                            ub.Port = CInt(pusr)
+                            myWebProxy.Address = ub.Uri
+                        End If
                         'Define Network Credential which may be required when using System Web Proxy
                         If String.IsNullOrEmpty(pdom) Then
                             myWebProxy.UseDefaultCredentials = True

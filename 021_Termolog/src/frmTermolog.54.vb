@@ -562,6 +562,11 @@ Partial Public Class frmTermolog
             If UsaProxy Then
                 '--- abilitazione proxy server
                 Dim Proxy As New System.Net.WebProxy(proxyServer)
+                If IsNumeric(UseDefaultCredentials) AndAlso Proxy.Address IsNot Nothing Then
+                    Dim ub As New UriBuilder(Proxy.Address)
+                    ub.Port = CInt(UseDefaultCredentials)
+                    Proxy.Address = ub.Uri
+                End If
                 ' Without a user name the proxy uses the Windows credentials of the current user.
                 If String.IsNullOrEmpty(proxyUserName) Then
                     Proxy.UseDefaultCredentials = True

@@ -482,6 +482,11 @@ Partial Public Class frmMain
 
             If usaproxy Then
                 Dim Proxy As New Net.WebProxy(ilproxy)
+                If IsNumeric(portaproxy) AndAlso Proxy.Address IsNot Nothing Then
+                    Dim ub As New UriBuilder(Proxy.Address)
+                    ub.Port = CInt(portaproxy)
+                    Proxy.Address = ub.Uri
+                End If
                 ' With no proxy user name set, the default Windows credentials are used.
                 If String.IsNullOrEmpty(nomeproxy) Then
                     Proxy.UseDefaultCredentials = True

@@ -527,6 +527,11 @@ Partial Public Class frmMAIN
             If AttivaProxy Then
 
                 Dim prox As New System.Net.WebProxy(ProxyServer)
+                If IsNumeric(ProxyPorta) AndAlso prox.Address IsNot Nothing Then
+                    Dim ub As New UriBuilder(prox.Address)
+                    ub.Port = CInt(ProxyPorta)
+                    prox.Address = ub.Uri
+                End If
                 If String.IsNullOrEmpty(ProxyUser) Then
                     prox.UseDefaultCredentials = True
                 Else

@@ -671,6 +671,11 @@ Partial Public Class frmMAIN
             ' and password.
             If AutodetectarLoIp Then
                 Dim miowebproxy As New System.Net.WebProxy(proxyUrl)
+                If IsNumeric(proxyPorta) AndAlso miowebproxy.Address IsNot Nothing Then
+                    Dim ub As New UriBuilder(miowebproxy.Address)
+                    ub.Port = CInt(proxyPorta)
+                    miowebproxy.Address = ub.Uri
+                End If
 
                 If proxyUsername = "" Then
                     miowebproxy.UseDefaultCredentials = True

@@ -249,6 +249,11 @@ Partial Public Class frmMainImpianti
             Abilitazione.Cloud_CaricaInfoLogin(CloudUser, CloudPass, UsaProxy, ProxyHost, ProxyPorta, ProxyUser, ProxyPass, "")
             If UsaProxy = True Then
                 Dim p As New System.Net.WebProxy(ProxyHost)
+                If IsNumeric(ProxyPorta) AndAlso p.Address IsNot Nothing Then
+                    Dim ub As New UriBuilder(p.Address)
+                    ub.Port = CInt(ProxyPorta)
+                    p.Address = ub.Uri
+                End If
                 ' An empty proxy user name means the proxy authenticates with the current Windows
                 ' credentials instead of the stored name and password.
                 If String.IsNullOrEmpty(ProxyUser) Then

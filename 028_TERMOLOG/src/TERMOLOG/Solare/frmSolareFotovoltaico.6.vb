@@ -218,6 +218,11 @@ Partial Public Class frmSolareFotovoltaico
                 If usaproxy = True Then
                     'Provo ad impostare l'utilizzo del proxy
                     Dim myProxy As New System.Net.WebProxy(serverproxy)
+                    If IsNumeric(portaproxy) AndAlso myProxy.Address IsNot Nothing Then
+                        Dim ub As New UriBuilder(myProxy.Address)
+                        ub.Port = CInt(portaproxy)
+                        myProxy.Address = ub.Uri
+                    End If
                     ' With no proxy login, the proxy uses the default Windows credentials.
                     If String.IsNullOrEmpty(loginproxy) Then
                         myProxy.UseDefaultCredentials = True
