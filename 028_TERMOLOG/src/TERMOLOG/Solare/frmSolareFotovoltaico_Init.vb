@@ -222,6 +222,7 @@ Fine:
         pLastComune = CtrDatiProgetto1.Comune
 
         'crea tabella al volo
+        If Tabella IsNot Nothing Then Tabella.Dispose()
         Tabella = New GridControl
 
         ' Row 0 holds direct irradiation and row 1 diffuse, with columns 1..12 for month indexes
@@ -544,7 +545,7 @@ Fine:
 
         ChartControl2.PrimaryXAxis.RangeType = ChartAxisRangeType.Set
         ChartControl2.PrimaryXAxis.Range.Min = 0
-        ChartControl2.PrimaryXAxis.Range.Max = u - 2
+        ChartControl2.PrimaryXAxis.Range.Max = SerieDati.Points.Count - 1
 
         'configura assi x 
         ChartControl2.PrimaryXAxis.TickLabelsDrawingMode = ChartAxisTickLabelDrawingMode.BothUserAndAutomaticMode
