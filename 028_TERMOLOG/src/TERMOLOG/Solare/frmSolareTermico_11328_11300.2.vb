@@ -166,8 +166,9 @@ cls_While1:
         If System.Windows.Forms.Application.OpenForms(i) Is Me Then
             i = i + 1
         Else
-            System.Windows.Forms.Application.OpenForms(i).Close()
-            System.Windows.Forms.Application.OpenForms(i).Dispose()
+            Dim frmDaChiudere As System.Windows.Forms.Form = System.Windows.Forms.Application.OpenForms(i)
+            frmDaChiudere.Close()
+            frmDaChiudere.Dispose()
         End If
         If System.Windows.Forms.Application.OpenForms.Count = 1 Then GoTo cls_While_End
         GoTo cls_While1
