@@ -357,7 +357,11 @@ Partial Public Class frmSolareTermico_11328_11300
         CircularProgressItem1.Value += 1
         Application.DoEvents()
 
-        pIstanzaSolare.CalcolaTUTTO(CircularProgressItem1)
+        ' An error that stops the calculation leaves the results hidden.
+        If Not EseguiCalcoloTUTTO() Then
+            CircularProgressItem1.Visible = False
+            Exit Sub
+        End If
 
 
         CircularProgressItem1.Value += 1
@@ -379,6 +383,19 @@ Partial Public Class frmSolareTermico_11328_11300
         RibbonBarCalcolo_Calcolo.RecalcLayout()
 
     End Sub
+
+    ''' <summary>
+    ''' Runs the instance's full calculation. An error that stops it is shown and gives False.
+    ''' </summary>
+    Private Function EseguiCalcoloTUTTO() As Boolean
+        Try
+            pIstanzaSolare.CalcolaTUTTO(CircularProgressItem1)
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+            Return False
+        End Try
+    End Function
 
 #End Region 'Funzioni di calcolo
 
@@ -571,6 +588,7 @@ Partial Public Class frmSolareTermico_11328_11300
             cmbCollettore.Text = tmpStringa
 
         End If
+        frm.Dispose()
         frm = Nothing
 
     End Sub
@@ -622,7 +640,7 @@ Partial Public Class frmSolareTermico_11328_11300
                 pPannello_a2 = pIstanzaSolare.a2
                 pPannello_IAM = pIstanzaSolare.IAM
                 pPannello_EtaLoop = pIstanzaSolare.EtaLoop
-                pPannello_Ust = pIstanzaSolare.Eta0
+                pPannello_Ust = pIstanzaSolare.Ust
             End If
 
         End If
