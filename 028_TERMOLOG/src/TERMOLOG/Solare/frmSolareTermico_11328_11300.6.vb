@@ -63,6 +63,7 @@ Partial Public Class frmSolareTermico_11328_11300
             ' The project is marked as changed only when the dialog is confirmed with OK.
             pModificato = True
         End If
+        f3.Dispose()
         f3 = Nothing
     End Sub
 
@@ -174,16 +175,16 @@ Partial Public Class frmSolareTermico_11328_11300
                     Dim a As Double
                     Dim b As Double
                     ' The edited column takes its value from the live editor text, not yet
-                    ' committed, while the other dimension is read from row 1 of the grid. For
-                    ' example, 2 typed in column 1 with 1.5 in row 1, column 2 gives an area of
-                    ' 3.0.
+                    ' committed, while the other dimension is read from the same row of the grid.
+                    ' For example, 2 typed in column 1 with 1.5 in column 2 of that row gives an
+                    ' area of 3.0.
                     If renderer.ColIndex = 1 Then
                         ' If the text is not a number, CDbl raises an error, On Error Resume Next
                         ' skips the assignment and the value stays 0, giving an area of 0.
                         a = CDbl(renderer.ControlText)
-                        b = CDbl(gridPannelli.Item(1, 2).CellValue)
+                        b = CDbl(gridPannelli.Item(renderer.RowIndex, 2).CellValue)
                     Else
-                        a = CDbl(gridPannelli.Item(1, 1).CellValue)
+                        a = CDbl(gridPannelli.Item(renderer.RowIndex, 1).CellValue)
                         b = CDbl(renderer.ControlText)
                     End If
 
@@ -260,6 +261,7 @@ Partial Public Class frmSolareTermico_11328_11300
         Archivi.Elementi.clPannelloSolare.aggiungiPannelloLocale(pIstanzaSolare, cmbCollettore)
         ' An id of 0 or less means nothing was chosen, and the current selection is kept.
         If fo.idSelezionato > 0 Then ctrWizardFotovoltaico_Passo2.SettaCombo(cmbCollettore, fo.idSelezionato)
+        fo.Dispose()
         fo = Nothing
     End Sub
 
