@@ -17,7 +17,7 @@ Partial Public Class frmMAIN
         On Error Resume Next
         If e.KeyCode = Keys.Enter Then
             Dim f As New Strumenti.frmSearchForHelp
-            f.Indirizzo = "http://www.softwarehouse.example/cerca_faq.aspx?p=termolog&q=" & txtSearchForHelp.Text
+            f.Indirizzo = "http://www.softwarehouse.example/cerca_faq.aspx?p=termolog&q=" & Uri.EscapeDataString(txtSearchForHelp.Text)
             f.Show()
         End If
     End Sub

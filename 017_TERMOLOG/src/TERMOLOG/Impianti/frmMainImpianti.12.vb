@@ -673,8 +673,8 @@ Partial Public Class frmMainImpianti
         On Error Resume Next
         If e.KeyCode = Keys.Enter Then
             Dim frm As New TERMOLOG.Strumenti.frmSearchForHelp
-            ' The typed text is appended to the query string exactly as entered.
-            frm.Indirizzo = "http://www.vendor.example/cerca_faq.aspx?p=termolog&q=" & txtSearchForHelp.Text
+            ' The typed text is escaped before it is appended to the query string.
+            frm.Indirizzo = "http://www.vendor.example/cerca_faq.aspx?p=termolog&q=" & Uri.EscapeDataString(txtSearchForHelp.Text)
             frm.Show()
         End If
     End Sub

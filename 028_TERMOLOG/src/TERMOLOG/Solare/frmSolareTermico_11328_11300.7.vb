@@ -384,7 +384,7 @@ Partial Public Class frmSolareTermico_11328_11300
 		If e.KeyCode = Keys.Return Then
 			Dim frm As New frmSearchForHelp
 			' The search runs only on Return.
-			frm.Indirizzo = "http://www.softwarehouse.example/cerca_faq.aspx?p=termolog&q=" & txtSearchForHelp.Text
+			frm.Indirizzo = "http://www.softwarehouse.example/cerca_faq.aspx?p=termolog&q=" & Uri.EscapeDataString(txtSearchForHelp.Text)
 			frm.Show()
 		End If
 
