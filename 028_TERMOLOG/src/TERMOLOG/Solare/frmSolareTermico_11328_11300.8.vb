@@ -2,10 +2,12 @@ Namespace TERMOLOG.Solare
 Partial Public Class frmSolareTermico_11328_11300
     Inherits DevComponents.DotNetBar.RibbonForm
 
+    Private pRicaricaComune As Boolean
+
     Private Sub iniettaOstacoli() Handles ctr3D.ostacoliGenerati
         Call istanziaCartaSolare()
-        ' Old obstacles are cleared even when the 3D view produced none. The chart is redrawn only
-        ' when at least one obstacle arrived.
+        ' Old obstacles are cleared even when the 3D view produced none. The chart is redrawn in
+        ' either case.
         If Not IsNothing(ctrCartaSolare1) AndAlso Not IsNothing(ctrCartaSolare1.Ostacoli) Then
             ctrCartaSolare1.Ostacoli.Ostacoli.Clear()
         End If
@@ -13,9 +15,9 @@ Partial Public Class frmSolareTermico_11328_11300
             If Not IsNothing(ctrCartaSolare1) AndAlso Not IsNothing(ctrCartaSolare1.Ostacoli) Then
                 ctrCartaSolare1.Ostacoli.Ostacoli.AddRange(ctr3D.ostacoli)
             End If
-
-            ctrCartaSolare1.Aggiorna()
         End If
+
+        If Not IsNothing(ctrCartaSolare1) Then ctrCartaSolare1.Aggiorna()
     End Sub
 
     Private Sub butNuovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butNuovo.Click
@@ -39,6 +41,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
                 'visualizzo
                 frmArch.ShowDialog()
+                frmArch.Dispose()
                 'a) STORIZZAZIONE DEL PANNELLO PRECEDENTEMENTE PREDISPOSTo->Archivello!
                 Dim cosaera As String = cmbCollettore.Text
                 With cmbCollettore
@@ -116,9 +119,11 @@ Partial Public Class frmSolareTermico_11328_11300
         ' Cleared so DoWork reloads the town data even when the name is unchanged, since the
         ' coordinates did change.
         pLastComune = ""
-        ' A change that arrives while a load is running starts no new load.
+        ' A change that arrives while a load is running is loaded when that load completes.
         If Not BackgroundWorker1.IsBusy Then
             BackgroundWorker1.RunWorkerAsync(CtrDatiProgetto1.Comune)
+        Else
+            pRicaricaComune = True
         End If
         pModificato = True
     End Sub
@@ -157,6 +162,11 @@ Partial Public Class frmSolareTermico_11328_11300
             Tabella(0, c).CellValue = pComuneCorrente.Irradiazione_Diretta_H_2013(c - 1)
             Tabella(1, c).CellValue = pComuneCorrente.Irradiazione_Diffusa_H_2013(c - 1)
         Next
+        If pRicaricaComune Then
+            pRicaricaComune = False
+            pLastComune = ""
+            BackgroundWorker1.RunWorkerAsync(CtrDatiProgetto1.Comune)
+        End If
     End Sub
 
     Private Sub butCalcolaEtaLoop_Click(sender As Object, e As EventArgs) Handles butCalcolaEtaLoop.Click
