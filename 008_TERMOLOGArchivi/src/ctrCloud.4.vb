@@ -322,7 +322,7 @@ Partial Public Class ctrCloud
                 RaiseEvent DownloadElemento(elemento)
             Case "GENERATORE"
                 RaiseEvent DownloadElemento(elemento)
-            Case "PANNELLO_FOTOVOLTAICO"
+            Case "PANNELLO_FOTOVOLTAICO", "BATTERIA_ACCUMULO"
                 RaiseEvent DownloadElemento(elemento)
             Case "PANNELLO_SOLARE"
                 RaiseEvent DownloadElemento(elemento)

@@ -1563,7 +1563,9 @@ Public Class frmGeneratoriNew
     End Sub
 
     Private Sub Cancel_Button_Paint(sender As Object, e As PaintEventArgs) Handles btnAnnulla.Paint
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(159, 159, 159)), 0, 0, btnAnnulla.Width - 1, btnAnnulla.Height - 1)
+        Using p As New Pen(Color.FromArgb(159, 159, 159))
+            e.Graphics.DrawRectangle(p, 0, 0, btnAnnulla.Width - 1, btnAnnulla.Height - 1)
+        End Using
     End Sub
 
     Private Sub ButtonItem1_Click(sender As Object, e As EventArgs) Handles ButtonItem1.Click, ButtonItem3.Click

@@ -667,7 +667,9 @@ Public Class frmView
     Private Sub Cancel_Button_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles btnAnnulla.Paint
         ' Width - 1 and Height - 1 keep the right and bottom lines of the 1 px border inside the
         ' drawable area.
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(159, 159, 159)), 0, 0, btnAnnulla.Width - 1, btnAnnulla.Height - 1)
+        Using p As New Pen(Color.FromArgb(159, 159, 159))
+            e.Graphics.DrawRectangle(p, 0, 0, btnAnnulla.Width - 1, btnAnnulla.Height - 1)
+        End Using
 
     End Sub
 End Class

@@ -309,8 +309,9 @@ Public Class frmView
 
         ctrCloud1 = New Archivi.ctrCloud
         ctrCloud1.Dock = DockStyle.Fill
-        ' Only solar and photovoltaic types are listed in the filter.
-        ctrCloud1.Filtro = "PANNELLO_SOLARE;PANNELLO_FOTOVOLTAICO"
+        ' Only solar, photovoltaic and battery types are listed in the filter.
+        ctrCloud1.Filtro = "PANNELLO_SOLARE;PANNELLO_FOTOVOLTAICO;BATTERIA_ACCUMULO"
+        Me.Controls.Add(ctrCloud1)
 
     End Sub
 
@@ -588,6 +589,8 @@ Public Class frmView
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        idSelezionato = ctrSel.Id
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
@@ -597,7 +600,9 @@ Public Class frmView
 
     Private Sub Cancel_Button_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles btnAnnulla.Paint
         ' Width - 1 and Height - 1 keep the right and bottom border inside the button.
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(159, 159, 159)), 0, 0, btnAnnulla.Width - 1, btnAnnulla.Height - 1)
+        Using p As New Pen(Color.FromArgb(159, 159, 159))
+            e.Graphics.DrawRectangle(p, 0, 0, btnAnnulla.Width - 1, btnAnnulla.Height - 1)
+        End Using
     End Sub
 
 #End Region
@@ -771,7 +776,7 @@ Public Class frmView
                     guid = item.GUID
                     xml = IO.File.ReadAllText(fileName)
 
-                    tipoEl = "PANNELLO_FOTOVOLTAICO"
+                    tipoEl = "BATTERIA_ACCUMULO"
 
                     If item.Immagine <> "" Then
                         img = item.Immagine
