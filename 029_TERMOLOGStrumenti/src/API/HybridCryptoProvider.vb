@@ -168,7 +168,7 @@ Public Class HybridCryptoProvider
             Return encryptedData
         Catch e As Exception
             Console.WriteLine(e.Message)
-            Return Nothing
+            Throw
         End Try
     End Function
     Public Shared Function RSAEncryptWithCertificate(ByVal DataToEncrypt() As Byte,
@@ -209,7 +209,7 @@ Public Class HybridCryptoProvider
             Return decryptedData
         Catch e As Exception
             Console.WriteLine(e.Message)
-            Return Nothing
+            Throw
         End Try
     End Function
     Public Shared Function RSADecryptWithCertificate(ByVal DataToDecrypt() As Byte,
