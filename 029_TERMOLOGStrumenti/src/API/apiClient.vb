@@ -82,7 +82,7 @@ Public Module apiClient
         handler.UseProxy = True
         handler.Proxy = Abilitazione.Cloud_GetProxy
       End If
-      Dim client As New HttpClient(handler)
+      Using client As New HttpClient(handler)
 
       'Client ID nell'header della richiesta
       client.DefaultRequestHeaders.Add("Authorization", $"Bearer {token}")
@@ -96,7 +96,7 @@ Public Module apiClient
       Dim content As HttpContent = New FormUrlEncodedContent(nameValueCollection)
       content.Headers.ContentType = MediaTypeHeaderValue.Parse("application/x-www-form-urlencoded")
 
-      Dim response As Net.Http.HttpResponseMessage = Await client.PostAsync(endpoint, content)
+      Using response As Net.Http.HttpResponseMessage = Await client.PostAsync(endpoint, content)
       Dim responseMessage As String = Await response.Content.ReadAsStringAsync
       ' Error bodies are decrypted and logged too. Only the status code decides which value is
       ' returned.
@@ -118,6 +118,8 @@ Public Module apiClient
         Return response.StatusCode
 
       End If
+      End Using
+      End Using
 
       Return Nothing
 
@@ -144,7 +146,7 @@ Public Module apiClient
 
       End If
       'Inizializzazione del client nel caso in cui la richiesta vada a buon fine
-      Dim client As New HttpClient(handler)
+      Using client As New HttpClient(handler)
       ' Only the token request shortens the timeout. The other calls keep the HttpClient default
       ' of 100 seconds.
       client.Timeout = TimeSpan.FromSeconds(20)
@@ -172,7 +174,7 @@ Public Module apiClient
 
       'Invocazione della richiesta post verso l'endpoint per chiedere il token, risultato torna in formato Task(Of System.Net.Http.HttpResponseMessage)
       Dim postResult = client.PostAsync("https://auth.vendor.example/home/token", content)
-      Dim response As Net.Http.HttpResponseMessage = Await postResult
+      Using response As Net.Http.HttpResponseMessage = Await postResult
 
       If response.StatusCode = HttpStatusCode.OK Then
 
@@ -193,6 +195,8 @@ Public Module apiClient
 
         End If
       End If
+      End Using
+      End Using
       Return Nothing
 
     Catch ex As Exception
@@ -222,7 +226,7 @@ Public Module apiClient
         handler.UseProxy = True
         handler.Proxy = Abilitazione.Cloud_GetProxy
       End If
-      Dim client As New HttpClient(handler)
+      Using client As New HttpClient(handler)
 
       client.DefaultRequestHeaders.Add("Authorization", $"Bearer {token}")
       client.DefaultRequestHeaders.Add("Client_Id", client_id)
@@ -234,7 +238,7 @@ Public Module apiClient
       Dim content As HttpContent = New FormUrlEncodedContent(nameValueCollection)
       content.Headers.ContentType = MediaTypeHeaderValue.Parse("application/x-www-form-urlencoded")
 
-      Dim response As Net.Http.HttpResponseMessage = Await client.PostAsync(endpoint, content)
+      Using response As Net.Http.HttpResponseMessage = Await client.PostAsync(endpoint, content)
       Dim responseMessage As String = Await response.Content.ReadAsStringAsync
 
       If responseMessage IsNot Nothing Then
@@ -254,6 +258,8 @@ Public Module apiClient
         ' Nothing.
         Return Nothing
       End If
+      End Using
+      End Using
 
       Return Nothing
 
