@@ -131,6 +131,7 @@ Public Class AdminCheck
         End If
 
         Dim valore As Decimal = CDec(reg.GetValue("EnableLUA", 0))
+        reg.Close()
 
         Select Case valore
 
