@@ -119,7 +119,7 @@ Namespace Archivi
             End If
         End Sub
         ''' <summary>
-        ''' The file is saved even when the archive is empty, which creates it if it was missing.
+        ''' When the archive is empty the file is saved only if it was missing, which creates it.
         ''' </summary>
         Public Shared Sub SettaLette(filename As String)
             On Error Resume Next
@@ -127,7 +127,9 @@ Namespace Archivi
             For Each n In Archivio
                 n.Letta = True
             Next
-            SalvaArchivio(filename, Archivio)
+            If Archivio.Count > 0 OrElse Not File.Exists(filename) Then
+                SalvaArchivio(filename, Archivio)
+            End If
         End Sub
         Public Shared Sub SettaEliminate(filename As String)
             On Error Resume Next
@@ -136,7 +138,9 @@ Namespace Archivi
                 n.Letta = True
                 n.Eliminata = True
             Next
-            SalvaArchivio(filename, Archivio)
+            If Archivio.Count > 0 OrElse Not File.Exists(filename) Then
+                SalvaArchivio(filename, Archivio)
+            End If
         End Sub
 
 
