@@ -62,8 +62,10 @@ Namespace Archivi
             On Error Resume Next
             ' ritorna NEW in caso di file non trovato
             If Not File.Exists(filename) Then Return New ArchivioSpotLights
-            ' For an existing file, the deserializer's result is returned unchanged.
-            Return Serializzatore.DeSerialize(GetType(ArchivioSpotLights), filename)
+            ' For an existing file, the deserializer's result is returned, or NEW if it cannot be read.
+            Dim risultato As ArchivioSpotLights = TryCast(Serializzatore.DeSerialize(GetType(ArchivioSpotLights), filename), ArchivioSpotLights)
+            If risultato Is Nothing Then Return New ArchivioSpotLights
+            Return risultato
         End Function
         ''' <summary>
         ''' An unknown key adds no entry and the file is not rewritten.
