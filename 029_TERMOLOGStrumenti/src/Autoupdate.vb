@@ -58,8 +58,13 @@ Public Class Autoupdate
             ProcessInfo.Arguments = Downloads & " """ & localPath & """ " & "TEMPLATES"
             ProcessInfo.FileName = Path.Combine(My.Application.Info.DirectoryPath, "TERMOLOG.DownloaderH.exe")
             Proc = Process.Start(ProcessInfo)
+            If Err.Number <> 0 OrElse Proc Is Nothing Then
+                LogWriter.Log.WriteMessage(String.Format("AUTOUPDATE: TEMPLATES. {0}", Err.Description), TraceEventType.Error)
+                Exit Sub
+            End If
             ' Blocks until the helper process exits.
             Proc.WaitForExit()
+            Proc.Dispose()
             Proc = Nothing
             ProcessInfo = Nothing
             MsgBox(My.Resources.Aggiornamento_scaricato_e_inst, MsgBoxStyle.Information, "TERMOLOG")
@@ -172,7 +177,7 @@ Public Class Autoupdate
         ' version.
         If IO.File.Exists(nomePressoAmazonServer) Then IO.File.Delete(nomePressoAmazonServer)
         My.Computer.Network.DownloadFile(URL_Autoupdate & "VersioneAggiornamento.txt", nomePressoAmazonServer)
-        If Err.LastDllError > 0 Then
+        If Err.Number <> 0 Then
             LogWriter.Log.WriteMessage(String.Format("AUTOUPDATE: DOWNLOAD VersioneAggiornamento.txt. {0}", Err.Description), TraceEventType.Error)
             Return False
         End If
