@@ -88,8 +88,8 @@ Namespace Chart
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_UM", unitàMisura)
                 Dim plotOptions As String = ""
                 If mostraValori Then
-                    ' With mostraValori this writes value labels disabled and mouse tracking off.
-                    plotOptions = "line: { dataLabels: { enabled: false }, enableMouseTracking: false }"
+                    ' With mostraValori every point shows its value and mouse tracking is off.
+                    plotOptions = "line: { dataLabels: { enabled: true }, enableMouseTracking: false }"
                 End If
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_PLOT_OPTIONS", plotOptions)
             End If
@@ -104,7 +104,7 @@ Namespace Chart
                 ChartHelper.SostituisciVariabile(JS, "@VAR_UM", unitàMisura)
                 Dim plotOptions As String = ""
                 If mostraValori Then
-                    plotOptions = "line: { dataLabels: { enabled: false }, enableMouseTracking: false }"
+                    plotOptions = "line: { dataLabels: { enabled: true }, enableMouseTracking: false }"
                 End If
                 ChartHelper.SostituisciVariabile(JS, "@VAR_PLOT_OPTIONS", plotOptions)
             End If
@@ -681,10 +681,10 @@ Namespace Chart
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_MASSIMO_FLUSSO", Str(Math.Round(max, 2)))
                 sb.Clear()
                 ' Math.Ceiling rounds the payback time up to a whole index, e.g. 6.3 reads the
-                ' flow at index 7. andamentoFlussi must reach that index. The dashed marker is
-                ' added only when that flow is not negative; otherwise @VAR_LINES_TR becomes
+                ' flow at index 7. The dashed marker is added only when andamentoFlussi reaches
+                ' that index and that flow is not negative; otherwise @VAR_LINES_TR becomes
                 ' empty.
-                If andamentoFlussi(Math.Ceiling(tempoRitorno)) >= 0 Then
+                If Math.Ceiling(tempoRitorno) >= 0 AndAlso Math.Ceiling(tempoRitorno) < andamentoFlussi.Count AndAlso andamentoFlussi(Math.Ceiling(tempoRitorno)) >= 0 Then
                     ' The marker position uses Str, so it keeps a dot decimal. The label uses
                     ' ToString("N1") with the current culture: 6.25 rounds away from zero to 6.3
                     ' and shows as "6,3" under a comma-decimal culture. That is harmless here
@@ -736,7 +736,7 @@ Namespace Chart
                     sb.Clear()
                     ' Same marker rule as the HTML block: shown only when the flow at the
                     ' rounded-up payback index is not negative.
-                    If andamentoFlussi(Math.Ceiling(tempoRitorno)) >= 0 Then
+                    If Math.Ceiling(tempoRitorno) >= 0 AndAlso Math.Ceiling(tempoRitorno) < andamentoFlussi.Count AndAlso andamentoFlussi(Math.Ceiling(tempoRitorno)) >= 0 Then
                         sb.Append("{ value: " & Str(tempoRitorno) & ", color: 'rgba(255, 66, 0, 0.6)', width: 2, dashStyle: 'Dash', label: { text: 'TR att: " & Math.Round(tempoRitorno, 1, MidpointRounding.AwayFromZero).ToString("N1") & "', style: { color: '#333333' }, rotation: 0, x: -40, y: -8 } }")
                     End If
                     ChartHelper.SostituisciVariabile(script, "@VAR_LINES_TR", sb.ToString)
@@ -835,10 +835,10 @@ Namespace Chart
                     For Each number As Double In value
                         Dim singleValue As Double = number
                         sb.Append(Str(Math.Round(singleValue, 1)) & ",")
-                        ' sumAfs starts at 0 and can only grow, so Math.Abs leaves it unchanged.
-                        ' After the loop it holds the largest value across all scenarios, or 0
-                        ' when every value is negative.
-                        sumAfs = Math.Max(Math.Abs(sumAfs), singleValue)
+                        ' sumAfs starts at 0 and can only grow. After the loop it holds the
+                        ' largest magnitude across all scenarios, so negative values also fit
+                        ' inside the symmetric axis.
+                        sumAfs = Math.Max(sumAfs, Math.Abs(singleValue))
                     Next
                     sb.Append("] },")
                 Next
@@ -1250,11 +1250,11 @@ Namespace Chart
             End If
 
             Dim JS As String = LeggiTemplateJS(TIPO_GRAFICO.TZona)
-            If Not String.IsNullOrEmpty(HTML) Then
+            If Not String.IsNullOrEmpty(JS) Then
 
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_CARTELLA_DLL", folder_dll)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_DIMENSIONE_X", x)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_DIMENSIONE_Y", y)
+                ChartHelper.SostituisciVariabile(JS, "@VAR_CARTELLA_DLL", folder_dll)
+                ChartHelper.SostituisciVariabile(JS, "@VAR_DIMENSIONE_X", x)
+                ChartHelper.SostituisciVariabile(JS, "@VAR_DIMENSIONE_Y", y)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_SERIE", serie)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_MINIMO", minimo)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_MASSIMO", massimo)
@@ -1292,17 +1292,17 @@ Namespace Chart
             End If
 
             Dim JS As String = LeggiTemplateJS(TIPO_GRAFICO.TTermostato)
-            If Not String.IsNullOrEmpty(HTML) Then
+            If Not String.IsNullOrEmpty(JS) Then
 
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_CARTELLA_DLL", folder_dll)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_DIMENSIONE_X", x)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_DIMENSIONE_Y", y)
+                ChartHelper.SostituisciVariabile(JS, "@VAR_CARTELLA_DLL", folder_dll)
+                ChartHelper.SostituisciVariabile(JS, "@VAR_DIMENSIONE_X", x)
+                ChartHelper.SostituisciVariabile(JS, "@VAR_DIMENSIONE_Y", y)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_SERIE", serie)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_MINIMO", minimo)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_MASSIMO", massimo)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_BANDS", bands)
                 ChartHelper.SostituisciVariabile(JS, "@VAR_LINES", lines)
-                ChartHelper.SostituisciVariabile(JS, "@VAR_PLOT_OPTIONS", "series: { animation: false }")
+                ChartHelper.SostituisciVariabile(JS, "@VAR_PLOT_OPTIONS", "series: { animation: false }" & If(singolo, ", column: { stacking: 'normal'}", ""))
             End If
             SalvaJS(nomeFile.Replace(".html", ".js"), JS)
 
@@ -1568,10 +1568,10 @@ Namespace Chart
                 ' @VAR_SERIE is a prefix of @VAR_SERIE_C and @VAR_SERIE_H. Each replacement hits
                 ' every match, so the two longer names must be replaced first. If @VAR_SERIE went
                 ' first, @VAR_SERIE_C would become the first series text followed by "_C".
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_C", IIf(arraySerie.Length >= 3, arraySerie(2), "null"))
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_H", IIf(arraySerie.Length >= 2, arraySerie(1), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_C", If(arraySerie.Length >= 3, arraySerie(2), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_H", If(arraySerie.Length >= 2, arraySerie(1), "null"))
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE", IIf(arraySerie.Length >= 1, arraySerie(0), "null"))
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_P", IIf(arrayMax.Length >= 2, arrayMax(1), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_P", If(arrayMax.Length >= 2, arrayMax(1), "null"))
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_H", IIf(arrayMax.Length >= 1, arrayMax(0), "null"))
             End If
 
@@ -1587,10 +1587,10 @@ Namespace Chart
                     Dim arrayMax As String() = max.Split("|"c)
                     ' Same order as in the HTML block. The longer @VAR_SERIE_C and @VAR_SERIE_H
                     ' must be replaced before their prefix @VAR_SERIE.
-                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_C", IIf(arraySerie.Length >= 3, arraySerie(2), "null"))
-                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_H", IIf(arraySerie.Length >= 2, arraySerie(1), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_C", If(arraySerie.Length >= 3, arraySerie(2), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_H", If(arraySerie.Length >= 2, arraySerie(1), "null"))
                     ChartHelper.SostituisciVariabile(script, "@VAR_SERIE", IIf(arraySerie.Length >= 1, arraySerie(0), "null"))
-                    ChartHelper.SostituisciVariabile(script, "@VAR_MAX_P", IIf(arrayMax.Length >= 2, arrayMax(1), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_MAX_P", If(arrayMax.Length >= 2, arrayMax(1), "null"))
                     ChartHelper.SostituisciVariabile(script, "@VAR_MAX_H", IIf(arrayMax.Length >= 1, arrayMax(0), "null"))
                 End If
                 SalvaJS(nomeFile.Replace(".html", "") & index.ToString & ".js", script)
@@ -1618,16 +1618,16 @@ Namespace Chart
                 ' Parts map by position: 0 goes to TRM, 1 to TA, 2 to TOP. minimo and max below
                 ' follow the same order.
                 Dim arraySerie As String() = serie.Split("|"c)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_TOP", IIf(arraySerie.Length >= 3, arraySerie(2), "null"))
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_TA", IIf(arraySerie.Length >= 2, arraySerie(1), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_TOP", If(arraySerie.Length >= 3, arraySerie(2), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_TA", If(arraySerie.Length >= 2, arraySerie(1), "null"))
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_SERIE_TRM", IIf(arraySerie.Length >= 1, arraySerie(0), "null"))
                 Dim arrayMin As String() = minimo.Split("|"c)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_MIN_TOP", IIf(arrayMin.Length >= 3, arrayMin(2), "null"))
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_MIN_TA", IIf(arrayMin.Length >= 2, arrayMin(1), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_MIN_TOP", If(arrayMin.Length >= 3, arrayMin(2), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_MIN_TA", If(arrayMin.Length >= 2, arrayMin(1), "null"))
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_MIN_TRM", IIf(arrayMin.Length >= 1, arrayMin(0), "null"))
                 Dim arrayMax As String() = max.Split("|"c)
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_TOP", IIf(arrayMax.Length >= 3, arrayMax(2), "null"))
-                ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_TA", IIf(arrayMax.Length >= 2, arrayMax(1), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_TOP", If(arrayMax.Length >= 3, arrayMax(2), "null"))
+                ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_TA", If(arrayMax.Length >= 2, arrayMax(1), "null"))
                 ChartHelper.SostituisciVariabile(HTML, "@VAR_MAX_TRM", IIf(arrayMax.Length >= 1, arrayMax(0), "null"))
             End If
 
@@ -1642,16 +1642,16 @@ Namespace Chart
                     ' Same positional mapping as the HTML block. Each script piece receives all
                     ' three series and limits.
                     Dim arraySerie As String() = serie.Split("|"c)
-                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_TOP", IIf(arraySerie.Length >= 3, arraySerie(2), "null"))
-                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_TA", IIf(arraySerie.Length >= 2, arraySerie(1), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_TOP", If(arraySerie.Length >= 3, arraySerie(2), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_TA", If(arraySerie.Length >= 2, arraySerie(1), "null"))
                     ChartHelper.SostituisciVariabile(script, "@VAR_SERIE_TRM", IIf(arraySerie.Length >= 1, arraySerie(0), "null"))
                     Dim arrayMin As String() = minimo.Split("|"c)
-                    ChartHelper.SostituisciVariabile(script, "@VAR_MIN_TOP", IIf(arrayMin.Length >= 3, arrayMin(2), "null"))
-                    ChartHelper.SostituisciVariabile(script, "@VAR_MIN_TA", IIf(arrayMin.Length >= 2, arrayMin(1), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_MIN_TOP", If(arrayMin.Length >= 3, arrayMin(2), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_MIN_TA", If(arrayMin.Length >= 2, arrayMin(1), "null"))
                     ChartHelper.SostituisciVariabile(script, "@VAR_MIN_TRM", IIf(arrayMin.Length >= 1, arrayMin(0), "null"))
                     Dim arrayMax As String() = max.Split("|"c)
-                    ChartHelper.SostituisciVariabile(script, "@VAR_MAX_TOP", IIf(arrayMax.Length >= 3, arrayMax(2), "null"))
-                    ChartHelper.SostituisciVariabile(script, "@VAR_MAX_TA", IIf(arrayMax.Length >= 2, arrayMax(1), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_MAX_TOP", If(arrayMax.Length >= 3, arrayMax(2), "null"))
+                    ChartHelper.SostituisciVariabile(script, "@VAR_MAX_TA", If(arrayMax.Length >= 2, arrayMax(1), "null"))
                     ChartHelper.SostituisciVariabile(script, "@VAR_MAX_TRM", IIf(arrayMax.Length >= 1, arrayMax(0), "null"))
                 End If
                 SalvaJS(nomeFile.Replace(".html", "") & index.ToString & ".js", script)
