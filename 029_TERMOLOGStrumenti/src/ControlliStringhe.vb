@@ -274,13 +274,13 @@ Public Class ControlliStringhe
 
 	Public Shared ReadOnly Property CheckMark As String
 		Get
-			Return "\u2713"
+			Return ChrW(&H2713)
 		End Get
 	End Property
 
 	Public Shared ReadOnly Property CheckMarkHeavy As String
 		Get
-			Return "\u2714"
+			Return ChrW(&H2714)
 		End Get
 	End Property
 	Public Shared ReadOnly Property MetroQuadro As String
@@ -331,7 +331,7 @@ Public Class ControlliStringhe
 			'questa funzione restituisce true se il carattere e una vocale accentata, altrimenti false
 			Select Case AscW(c)
 				' Only these code points count. Any other accented vowel returns False.
-				Case Is = 192, 193, 200, 201, 205, 206, 210, 211, 217, 218 		'A, A, E, E, I, I, O, O, U, U
+				Case Is = 192, 193, 200, 201, 204, 205, 210, 211, 217, 218 		'A, A, E, E, I, I, O, O, U, U
 					Return True
 				Case Is = 224, 225, 232, 233, 236, 237, 242, 243, 249, 250 			'a, a, e, e, i, i, o, o, u, u
 					Return True
@@ -462,7 +462,7 @@ Public Class ControlliStringhe
 		Else	'mettiamo come se fosse scritta anche in invariant culture
 			'gestione standard, verifichiamo il carattere per dividere nella conversione
 			'lo converto in base ai separatori validi per carattere
-			If stringa.Contains(",") AndAlso My.Application.UICulture.NumberFormat.NumberDecimalSeparator <> "," Then stringa = stringa.Replace(",", My.Application.UICulture.NumberFormat.NumberDecimalSeparator)
+			If stringa.Contains(",") AndAlso My.Application.UICulture.TextInfo.ListSeparator <> "," Then stringa = stringa.Replace(",", My.Application.UICulture.TextInfo.ListSeparator)
 			If stringa.Contains(".") AndAlso My.Application.UICulture.NumberFormat.NumberDecimalSeparator <> "." Then stringa = stringa.Replace(".", My.Application.UICulture.NumberFormat.NumberDecimalSeparator)
 			Return CType(System.ComponentModel.TypeDescriptor.GetConverter(GetType(System.Drawing.Font)).ConvertFromString(stringa), System.Drawing.Font)
 		End If
@@ -490,8 +490,8 @@ Public Class ControlliStringhe
 	Public Shared ReadOnly Property HTML_Spaces(Optional ByVal n As UInt16 = 1) As String
 		Get
 			Dim result As String = String.Empty
-			' The loop runs from 0 to n, so it emits n+1 entities. The default n = 1 yields two.
-			For i As UInt16 = 0 To n
+			' The loop runs from 1 to n, so it emits n entities. The default n = 1 yields one.
+			For i As UInt16 = 1 To n
 				result &= "&nbsp;"
 			Next
 			Return result
