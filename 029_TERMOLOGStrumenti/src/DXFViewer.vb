@@ -87,14 +87,17 @@ Public Class DXFViewer
             ' Clearing first means the check below reflects only the DrawImage attempt, not an
             ' earlier failed CAD read.
             Err.Clear()
-            gr_dest.DrawImage(Image.FromFile(nomeFile), 0, 0)
+            Dim imgSorgente As Image = Image.FromFile(nomeFile)
+            gr_dest.DrawImage(imgSorgente, 0, 0)
             If Err.Number <> 0 Then
                 gr_dest.DrawString("Formato non riconosciuto", New Font("Tahoma", 8), Brushes.Black, iW / 2, iH / 2, sf)
             End If
+            If imgSorgente IsNot Nothing Then imgSorgente.Dispose()
             nonFile = True
         Else
             myGfx.Draw(gr_dest, pic.ClientRectangle)
         End If
+        gr_dest.Dispose()
 
 
         DstBitmap.Save(tempmodel, System.Drawing.Imaging.ImageFormat.Jpeg)
@@ -158,10 +161,10 @@ Public Class DXFViewer
             Dim sf As New StringFormat
             sf.LineAlignment = StringAlignment.Center
             sf.Alignment = StringAlignment.Center
-            Err.Clear()
             If Err.Number <> 0 Then
                 gr_dest.DrawString("Formato non riconosciuto", New Font("Segoe UI", 8), Brushes.Black, iW / 2, iH / 2, sf)
             End If
+            Err.Clear()
         Else
             If ConAntiAlias Then
                 gr_dest.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
@@ -173,10 +176,11 @@ Public Class DXFViewer
             gr_dest.Clear(Color.White)
             gr_dest.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
             gr_dest.TextRenderingHint = Drawing.Text.TextRenderingHint.SingleBitPerPixelGridFit
-            gr_dest.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+            If ConAntiAlias Then gr_dest.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
             myGfx.Draw(gr_dest, New Rectangle(0, 0, Dimensione.Width, Dimensione.Height))
         End If
+        gr_dest.Dispose()
 
         ' The file is always written as BMP, whatever extension nomeImmagine has.
         DstBitmap.Save(nomeImmagine, Drawing.Imaging.ImageFormat.Bmp)
@@ -291,11 +295,14 @@ Public Class DXFViewer
             sf.Alignment = StringAlignment.Center
             Dim itemW As Single = gr_dest.VisibleClipBounds.Width
             Dim itemH As Single = gr_dest.VisibleClipBounds.Height
-            gr_dest.DrawLine(New Pen(Color.Red, 2.0!), 0, 0, itemW, itemH)
-            gr_dest.DrawLine(New Pen(Color.Red, 2.0!), 0, itemH, itemW, 0)
+            Dim penCroce As New Pen(Color.Red, 2.0!)
+            gr_dest.DrawLine(penCroce, 0, 0, itemW, itemH)
+            gr_dest.DrawLine(penCroce, 0, itemH, itemW, 0)
+            penCroce.Dispose()
         End If
         ' Subtracting 1 keeps the right and bottom border lines inside the bitmap.
         gr_dest.DrawRectangle(Pens.Silver, 0, 0, gr_dest.VisibleClipBounds.Width - 1, gr_dest.VisibleClipBounds.Height - 1)
+        gr_dest.Dispose()
 
         DstBitmap.Save(tempmodel, System.Drawing.Imaging.ImageFormat.Jpeg)
         dove.SizeMode = PictureBoxSizeMode.CenterImage
@@ -388,6 +395,9 @@ Public Class DXFViewer
         gr_dest2.FillRectangle(bb, New Rectangle(0, 0, dove.Size.Width, dove.Size.Height))
         gr_dest2.DrawRectangle(Pens.Silver, New Rectangle(0, 0, dove.Size.Width - 1, dove.Size.Height - 1))
         dove.CheckBoxImageChecked = DstBitmap2.Clone
+        bb.Dispose()
+        gr_dest2.Dispose()
+        gr_dest.Dispose()
 
         DstBitmap.Dispose()
         DstBitmap2.Dispose()
@@ -495,6 +505,7 @@ Public Class DXFViewer
             gr_dest.DrawLine(New Pen(Color.Red, 2.0!), 0, itemH, itemW, 0)
         End If
 
+        gr_dest.Dispose()
         DstBitmap.Save(tempmodel, System.Drawing.Imaging.ImageFormat.Jpeg)
         dove.Image = DstBitmap.Clone
         DstBitmap.Dispose()
