@@ -66,7 +66,14 @@ Public Class FileReadOnly
         Try
 
             If (InfoFileLock Is Nothing) Then Return
-            Using sw As StreamWriter = InfoFileLock.CreateText()
+            Dim fs As FileStream = Nothing
+            Try
+                fs = New FileStream(InfoFileLock.FullName, FileMode.CreateNew, FileAccess.Write)
+            Catch
+                If File.Exists(InfoFileLock.FullName) Then InfoFileLock = Nothing
+                Throw
+            End Try
+            Using sw As New StreamWriter(fs)
                 sw.WriteLine(My.Computer.Name.Trim())
             End Using
             InfoFileLock.Attributes = InfoFileLock.Attributes Or System.IO.FileAttributes.Hidden
