@@ -364,6 +364,7 @@ Public Class Formattazione
             oreader = Nothing
         Else
             RecuperaFormattazioniDaMySettings()
+            If _UMEnergia = Nothing OrElse _UMEnergia = "" Then _UMEnergia = "kWh"
             ' Any required format left empty by the import means defaults for all fields.
             ' Otherwise the imported values are written to the new file, so the older source is
             ' not needed again.
