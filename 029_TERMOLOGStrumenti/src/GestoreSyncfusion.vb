@@ -424,7 +424,7 @@ Partial Public Class GestoreSyncfusion
         Cella.CellFormat.Borders.Left.Color = System.Drawing.Color.FromArgb(0, 0, 0)
         Cella.CellFormat.Borders.Right.Color = System.Drawing.Color.FromArgb(0, 0, 0)
 
-        If IsNothing(backColor) Then
+        If backColor.IsEmpty Then
             Cella.CellFormat.BackColor = System.Drawing.Color.FromArgb(255, 255, 255)
         Else
             Cella.CellFormat.BackColor = backColor
@@ -453,7 +453,7 @@ Partial Public Class GestoreSyncfusion
             Cella.CellFormat.Paddings.Right = 1.75
         End If
 
-        If IsNothing(backColor) Then
+        If backColor.IsEmpty Then
             Cella.CellFormat.BackColor = System.Drawing.Color.FromArgb(255, 255, 255)
         Else
             Cella.CellFormat.BackColor = backColor
