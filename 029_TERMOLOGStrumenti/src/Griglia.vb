@@ -302,9 +302,10 @@ Public Class Griglia
             If idClipData.GetDataPresent(DataFormats.CommaSeparatedValue) Then
 
                 ' A CSV format on the clipboard is taken as the sign of tabular data. The text
-                ' itself is read tab-separated, with lines split on CR. The first line fixes the
-                ' column count.
-                Dim lcDataLines() As String = testoClip.Split(New Char() {ControlChars.Cr})
+                ' itself is read tab-separated, with lines split on line breaks; the break that ends
+                ' the last line opens no row. The first line fixes the column count.
+                Dim lcDataLines() As String = testoClip.Split(New String() {ControlChars.CrLf, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.None)
+                If lcDataLines.Length > 1 AndAlso lcDataLines(lcDataLines.Length - 1) = "" Then ReDim Preserve lcDataLines(lcDataLines.Length - 2)
                 Dim col As Integer = (CType(lcDataLines(0), String)).Split(New Char() {ControlChars.Tab}).Length
                 For i As Integer = 0 To col - 1
                     loData.Columns.Add()
@@ -487,6 +488,7 @@ Public Class Griglia
             End If
         End If
 
+        sfd.Dispose()
         sfd = Nothing
 
 
@@ -685,6 +687,7 @@ Public Class Griglia
                     objProperties.Image.Save(TempImgFile, Imaging.ImageFormat.Png)
                     Dim immagine = Strumenti.Immagini.CaricaImmagineInFrame2(TempImgFile, griglia.Model.ColWidths.GetSize(cel.Col))
                     immagine.Save(TempImgFile, Imaging.ImageFormat.Png)
+                    immagine.Dispose()
                     immagine = Nothing
 
                     ' Stretched or zoomed pictures are redrawn to the column width and placed one
@@ -893,6 +896,7 @@ Public Class Griglia
                 If System.IO.File.Exists(sfd.FileName) Then
                     System.IO.File.Delete(sfd.FileName)
                 End If
+                If System.IO.File.Exists(sfd.FileName) Then Exit Sub
 
                 ' When this is off, numeric text is exported as text and the grid's cells are left
                 ' unchanged.
@@ -949,6 +953,7 @@ Public Class Griglia
                 If System.IO.File.Exists(sfd.FileName) Then
                     System.IO.File.Delete(sfd.FileName)
                 End If
+                If System.IO.File.Exists(sfd.FileName) Then Exit Sub
 
                 SettaCampiNumerici(griglia)
 
