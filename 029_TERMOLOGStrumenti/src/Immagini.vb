@@ -45,7 +45,7 @@ Public Class Immagini
 
     Public Shared Sub Flippa(pathBMP As String, inX As Boolean, Optional angolo As Single = 0.0)
         Dim ext As String = Path.GetExtension(pathBMP)
-        Dim nomeTemp As String = My.Computer.FileSystem.GetTempFileName & ext
+        Dim nomeTemp As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & ext
         'Copio l'immagine originale su una temp
         Err.Clear()
         Using immagine As Image = Image.FromFile(pathBMP)
@@ -105,7 +105,7 @@ Public Class Immagini
             End Using
         End Using
 
-        If Err.Number = 0 Then
+        If Err.Number = 0 AndAlso File.Exists(nomeTemp) Then
             'ALTRIMENTI LA RUOTA IMMAGINE SULL'ARENA SI BLOCCA FINO A CHE NON SI CHIUDE IL PROGRAMMA
             File.Delete(pathBMP)
             File.Copy(nomeTemp, pathBMP)
@@ -130,7 +130,7 @@ Public Class Immagini
     Public Shared Sub RuotaImmagine(pathBMP As String, angolo As Single)
         On Error Resume Next
         Dim ext As String = Path.GetExtension(pathBMP)
-        Dim nomeTemp As String = My.Computer.FileSystem.GetTempFileName & ext
+        Dim nomeTemp As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & ext
         'Copio l'immagine originale su una temp
         Err.Clear()
         Using immagine As Image = Image.FromFile(pathBMP)
@@ -177,8 +177,8 @@ Public Class Immagini
         End Using
 
         ' Err is cleared just before loading, so under On Error Resume Next only a failure in
-        ' loading, drawing or saving keeps the original file from being replaced.
-        If Err.Number = 0 Then
+        ' loading, drawing or saving, or a missing saved copy, keeps the original file from being replaced.
+        If Err.Number = 0 AndAlso File.Exists(nomeTemp) Then
             'ALTRIMENTI LA RUOTA IMMAGINE SULL'ARENA SI BLOCCA FINO A CHE NON SI CHIUDE IL PROGRAMMA
             File.Delete(pathBMP)
             File.Copy(nomeTemp, pathBMP)
@@ -247,7 +247,7 @@ Public Class Immagini
         ' With no Nome2, the output goes to a new temp path carrying the source extension, so the
         ' source is never overwritten.
         If Nome2 = "" Then
-            nomeOutput = My.Computer.FileSystem.GetTempFileName & ext
+            nomeOutput = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & ext
         Else
             nomeOutput = Nome2
         End If
@@ -499,6 +499,7 @@ Public Class Immagini
         Dim fs As New FileStream(pFile, FileMode.Open, FileAccess.Read, FileShare.Read)
         Dim br As New BinaryReader(fs)
         Dim ms As New MemoryStream(br.ReadBytes(CInt(fs.Length)))
+        br.Close()
         Dim Data As Byte() = ms.ToArray
         ms.Close()
         Return Data
@@ -543,7 +544,7 @@ Public Class Immagini
         Else
             f = w / immagine.Width
             x = (w / 2) - (immagine.Width * f / 2)
-            g.DrawImage(immagine, x, 0, immagine.Width * f, w)
+            g.DrawImage(immagine, x, 0, immagine.Width * f, immagine.Height * f)
         End If
         immagine.Dispose()
 
@@ -667,7 +668,7 @@ Public Class Immagini
         On Error Resume Next
         If Not File.Exists(pFile) Then Return New Size
         Dim Immagine As System.Drawing.Image = Nothing
-        Dim fs As New System.IO.FileStream(pFile, System.IO.FileMode.Open)
+        Dim fs As New System.IO.FileStream(pFile, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
         Dim br As New System.IO.BinaryReader(fs)
         Dim ms As New System.IO.MemoryStream(br.ReadBytes(CInt(fs.Length)))
         br.Close()
@@ -692,7 +693,7 @@ Public Class Immagini
         Dim retImage As Image = Nothing
 
         Dim Immagine As Image = Nothing
-        Dim fs As New System.IO.FileStream(pFile, FileMode.Open)
+        Dim fs As New System.IO.FileStream(pFile, FileMode.Open, FileAccess.Read, FileShare.Read)
         Dim br As New System.IO.BinaryReader(fs)
         Dim ms As New System.IO.MemoryStream(br.ReadBytes(CInt(fs.Length)))
         br.Close()
@@ -709,6 +710,7 @@ Public Class Immagini
         Else
             retImage = Immagine.GetThumbnailImage(CInt(AltezMax * rapporto), CInt(AltezMax), myCallback, IntPtr.Zero)
         End If
+        Immagine.Dispose()
 
         Return retImage
     End Function
@@ -739,7 +741,7 @@ Public Class Immagini
         Dim retImage As Image = Nothing
 
         Dim Immagine As Image = Nothing
-        Dim fs As New System.IO.FileStream(NomeFileImmagine, FileMode.Open)
+        Dim fs As New System.IO.FileStream(NomeFileImmagine, FileMode.Open, FileAccess.Read, FileShare.Read)
         Dim br As New System.IO.BinaryReader(fs)
         Dim ms As New System.IO.MemoryStream(br.ReadBytes(CInt(fs.Length)))
         br.Close()
@@ -754,6 +756,7 @@ Public Class Immagini
         Else
             retImage = Immagine.GetThumbnailImage(CInt(AltezMax * rapporto), CInt(AltezMax), myCallback, IntPtr.Zero)
         End If
+        Immagine.Dispose()
         If NomeFileThumb.ToLower.EndsWith(".bmp") Then
             retImage.Save(NomeFileThumb, ImageFormat.Bmp)
         ElseIf NomeFileThumb.ToLower.EndsWith(".jpg") Or NomeFileThumb.ToLower.EndsWith(".jpeg") Then
