@@ -35,7 +35,7 @@ Public Class LogWriter
     Public Shared ReadOnly Property Log As LogWriter
         Get
             If istanza Is Nothing Then
-                Contatore = New System.Diagnostics.Stopwatch
+                Contatore = System.Diagnostics.Stopwatch.StartNew()
                 istanza = New LogWriter
             End If
             Return istanza
@@ -136,7 +136,7 @@ Public Class LogWriter
         Get
             ' The id is read once and cached for every later log line.
             If Not _processId.HasValue Then
-                Using proc As Object = Process.GetCurrentProcess
+                Using proc As Process = Process.GetCurrentProcess
                     _processId = proc.Id
                 End Using
             End If
