@@ -176,7 +176,7 @@ Public Class Novità
         On Error Resume Next
         Dim l As New LabelX
         l.Font = New Drawing.Font("Arial", 10)
-        l.Text = Chr(149) & " " & Text.Replace(vbLf, vbCrLf).Replace(vbCrLf, vbCrLf & Chr(149) & " ")
+        l.Text = Chr(149) & " " & Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf).Replace(vbCrLf, vbCrLf & Chr(149) & " ")
         If (Abbonamento) Then
             l.Text &= String.Format("<font color='RoyalBlue'> ({0})</font>", My.Resources.String8)
         End If
