@@ -28,14 +28,16 @@ Public Class PreferenzeNotificheSerialize
     End Sub
 
     ''' <summary>
-    ''' A missing file gives all alerts on. An error while reading returns Nothing.
+    ''' A missing file gives all alerts on. An error while reading also gives all alerts on.
     ''' </summary>
     Public Shared Function CaricaPreferenze(ByVal filename As String) As PreferenzeNotificheSerialize
         On Error Resume Next
 
         If Not File.Exists(filename) Then Return New PreferenzeNotificheSerialize
 
-        Return CType(Serializzatore.Serializzatore.DeSerialize(GetType(PreferenzeNotificheSerialize), filename), PreferenzeNotificheSerialize)
+        Dim pref As PreferenzeNotificheSerialize = CType(Serializzatore.Serializzatore.DeSerialize(GetType(PreferenzeNotificheSerialize), filename), PreferenzeNotificheSerialize)
+        If pref Is Nothing Then pref = New PreferenzeNotificheSerialize
+        Return pref
 
     End Function
 
