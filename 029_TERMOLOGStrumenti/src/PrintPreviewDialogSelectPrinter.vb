@@ -296,18 +296,25 @@ Public Class PrintPreviewDialogSelectPrinter
         Select Case margine
             Case Margini.Normale
                 btnMargini.Text = My.Resources.Margini_normali_1_7_cm
-                ' Margins takes left, right, top, bottom; here top and bottom stay at 19 while the
-                ' sides change.
-                Document.DefaultPageSettings.Margins = New Printing.Margins(17, 17, 19, 19)
+                ' Margins takes left, right, top, bottom in millimetres; here top and bottom stay at
+                ' 19 while the sides change.
+                Document.DefaultPageSettings.Margins = MarginiMm(17, 17, 19, 19)
             Case Margini.Largo
                 btnMargini.Text = My.Resources.Margini_larghi_2_5_cm
-                Document.DefaultPageSettings.Margins = New Printing.Margins(25, 25, 25, 25)
+                Document.DefaultPageSettings.Margins = MarginiMm(25, 25, 25, 25)
             Case Margini.Stretto
                 btnMargini.Text = My.Resources.Margini_stretti_0_6_cm
-                Document.DefaultPageSettings.Margins = New Printing.Margins(6, 6, 19, 19)
+                Document.DefaultPageSettings.Margins = MarginiMm(6, 6, 19, 19)
             ' Custom leaves the document's margins as they are and only updates the label.
             Case Margini.Personalizzato
                 btnMargini.Text = My.Resources.Margini_personalizzati0
         End Select
     End Sub
+
+    ''' <summary>
+    ''' Builds margins given in millimetres, converted to the hundredths of an inch that Margins uses.
+    ''' </summary>
+    Private Shared Function MarginiMm(ByVal sinistro As Integer, ByVal destro As Integer, ByVal superiore As Integer, ByVal inferiore As Integer) As Printing.Margins
+        Return Printing.PrinterUnitConvert.Convert(New Printing.Margins(sinistro * 10, destro * 10, superiore * 10, inferiore * 10), Printing.PrinterUnit.TenthsOfAMillimeter, Printing.PrinterUnit.Display)
+    End Function
 End Class
