@@ -330,9 +330,9 @@ Partial Class frmTermolog
             MsgBox(f, vbInformation, "APESMART")
             Return False
         End If
-        ' Both files are extracted to Folder_Temp2 and read from there, so a file left over from
-        ' an earlier extraction with the same name would be read if this extraction writes
-        ' nothing.
+        ' Both files are extracted to Folder_Temp2 and read from there; a file left over from an
+        ' earlier extraction with the same name is deleted first.
+        IO.File.Delete(System.IO.Path.Combine(Programma.Folder_Temp2, "ignew.xml"))
         Zip.DecomprimiSingoloFile(Programma.Folder_Temp2, nomefile, "ignew.xml")
         Dim fx As String = System.IO.Path.Combine(Programma.Folder_Temp2, "ignew.xml")
         If (System.IO.File.Exists(fx)) Then
@@ -349,6 +349,7 @@ Partial Class frmTermolog
             If p.UnitàImmobiliari.Count > 1 Then Return False
             If p.Edifici.Count > 1 Then Return False
             If p.Livelli(0).Strutture.Count > 0 Then Return False
+            IO.File.Delete(System.IO.Path.Combine(Programma.Folder_Temp2, "relazione.rel"))
             Zip.DecomprimiSingoloFile(Programma.Folder_Temp2, nomefile, "relazione.rel")
             fx = System.IO.Path.Combine(Programma.Folder_Temp2, "relazione.rel")
             If (System.IO.File.Exists(fx)) Then

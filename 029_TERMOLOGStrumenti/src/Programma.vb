@@ -814,7 +814,7 @@ Public Class Programma
         On Error Resume Next
         Dim nomeFile As String = Folder_INI()
         nomeFile = Path.Combine(nomeFile, "contab_Opzioni.txt")
-        If Not File.Exists(nomeFile) Then Return True
+        If Not File.Exists(nomeFile) Then Return ""
         Dim scelta As String = File.ReadAllText(nomeFile)
         Return scelta
 
@@ -903,8 +903,8 @@ Public Class Programma
         On Error Resume Next
         Dim nomeFile As String = Path.Combine(Folder_INI(), "involucro_wizard_opzioni.txt")
         If Not File.Exists(nomeFile) Then Return ""
-        Dim scelta As Boolean = File.ReadAllText(nomeFile)
-        Return scelta = CBool("1")
+        Dim scelta As String = File.ReadAllText(nomeFile)
+        Return scelta
     End Function
     Public Shared Sub Set_WizardSoloGeneratoriPreferiti(ByVal valore As Boolean)
         On Error Resume Next
@@ -2044,7 +2044,7 @@ Public Class Programma
         On Error Resume Next
 
         Dim destinazione As String
-        destinazione = folder.Replace("My TERMOLOG " & (ProgressivoProgramma() - 1).ToString, "My TERMOLOG " & ProgressivoProgramma.ToString)
+        destinazione = folder.Replace(Folder_My13(), Folder_My(True))
         If Not Directory.Exists(destinazione) Then Directory.CreateDirectory(destinazione)
         Dim files() As String = System.IO.Directory.GetFiles(folder, "*.*")
         If files IsNot Nothing Then
@@ -2063,7 +2063,7 @@ Public Class Programma
         On Error Resume Next
 
         Dim destinazione As String
-        destinazione = folder.Replace("My TERMOLOG " & (ProgressivoProgramma() - 1).ToString, "My TERMOLOG " & ProgressivoProgramma.ToString)
+        destinazione = folder.Replace(Folder_My13(), Folder_My(True))
         If Not Directory.Exists(destinazione) Then Directory.CreateDirectory(destinazione)
         Dim files() As String = System.IO.Directory.GetFiles(folder, pattern)
         If files IsNot Nothing Then
@@ -2081,7 +2081,7 @@ Public Class Programma
         On Error Resume Next
 
         Dim destinazione As String
-        destinazione = folder.Replace("My TERMOLOG " & (ProgressivoProgramma() - 1).ToString, "My TERMOLOG " & ProgressivoProgramma.ToString)
+        destinazione = folder.Replace(Folder_My13(), Folder_My(True))
         If Not Directory.Exists(destinazione) Then Directory.CreateDirectory(destinazione)
 
         For Each fileName In fileDaCopiare
@@ -2993,6 +2993,7 @@ Public Class Programma
 
         ' decomprimo il file selezionato
         Dim folderTemp As String = Folder_Temp2()
+        IO.File.Delete(System.IO.Path.Combine(folderTemp, "ProgettoCorrente.xml"))
         Zip.DecomprimiSingoloFile(folderTemp, nomeFile, "ProgettoCorrente.xml")
 
 
@@ -3028,6 +3029,7 @@ Public Class Programma
 
         ' decomprimo il file selezionato
         Dim folderTemp As String = Folder_Temp2()
+        IO.File.Delete(System.IO.Path.Combine(folderTemp, "ProgettoCorrente.xml"))
         Zip.DecomprimiSingoloFile(folderTemp, nomeFile, "ProgettoCorrente.xml")
 
 
@@ -3254,6 +3256,7 @@ Public Class Programma
 
         On Error Resume Next
 
+        IO.File.Delete(IO.Path.Combine(Folder_Temp2, "lombardia.txt"))
         If Programma.isLogical Then
             RensaTra.ZipSystem.DecomprimiSingoloFile(nomefile, Folder_Temp2, "lombardia.txt", True)
         Else
@@ -3276,6 +3279,7 @@ Public Class Programma
     Public Shared Function ProgettoAPESMART(nomefile As String) As Boolean
 
         On Error Resume Next
+        IO.File.Delete(IO.Path.Combine(Folder_Temp2, "apesmart.txt"))
         If Programma.isLogical Then
             RensaTra.ZipSystem.DecomprimiSingoloFile(nomefile, Folder_Temp2, "apesmart.txt", True)
         Else
