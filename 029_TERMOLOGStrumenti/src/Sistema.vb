@@ -83,8 +83,8 @@ Public Class Sistema
             Dim query As New ManagementObjectSearcher("root\CIMV2", "SELECT * FROM Win32_VideoController")
             For Each q As ManagementObject In query.Get
                 If q("ConfigManagerErrorCode") = 0 Then
-                    Dim scheda As String = q("Caption")
-                    Dim video As String = q("VideoProcessor")
+                    Dim scheda As String = Convert.ToString(q("Caption"))
+                    Dim video As String = Convert.ToString(q("VideoProcessor"))
                     scheda = scheda.ToLower
                     video = video.ToLower
                     If scheda.Contains("parallels display adapter") Then iSVirtualParallel = True
@@ -122,8 +122,8 @@ Public Class Sistema
         tempo.AppendLine("Formati numeri e valute")
         tempo.AppendLine(vbTab & "Separatore migliaia numeri: " & My.Computer.Info.InstalledUICulture.NumberFormat.NumberGroupSeparator)
         tempo.AppendLine(vbTab & "Separatore migliaia valuta: " & My.Computer.Info.InstalledUICulture.NumberFormat.CurrencyGroupSeparator)
-        tempo.AppendLine(vbTab & "Separatore decimale numeri: " & My.Computer.Info.InstalledUICulture.NumberFormat.CurrencyDecimalSeparator)
-        tempo.AppendLine(vbTab & "Separatore decimale valuta: " & My.Computer.Info.InstalledUICulture.NumberFormat.NumberDecimalSeparator)
+        tempo.AppendLine(vbTab & "Separatore decimale numeri: " & My.Computer.Info.InstalledUICulture.NumberFormat.NumberDecimalSeparator)
+        tempo.AppendLine(vbTab & "Separatore decimale valuta: " & My.Computer.Info.InstalledUICulture.NumberFormat.CurrencyDecimalSeparator)
         tempo.AppendLine(vbTab & "Separatore di elenco: " & My.Computer.Info.InstalledUICulture.TextInfo.ListSeparator)
         Return tempo.ToString
     End Function
@@ -180,7 +180,7 @@ Public Class Sistema
             testo.AppendLine(String.Format("{0}Accesso alla cartella di installazione NEGATO", vbTab))
         End If
         testo.AppendLine()
-        testo.AppendLine(String.Format("Sistema operativo a 64 bit", vbTab))
+        testo.AppendLine(String.Format("Sistema operativo a {1} bit", vbTab, IIf(Environment.Is64BitOperatingSystem, "64", "32")))
 
         testo.AppendLine()
 
