@@ -4,7 +4,7 @@ Public Class Skype
 
     Public Shared Sub ChiamaContatto(ByVal nomeOrNumber As String)
 
-        On Error Resume Next
+        Try
 
         Dim appSkype = GetApp()
         If File.Exists(appSkype) Then
@@ -16,13 +16,16 @@ Public Class Skype
 
             MsgBox(My.Resources.Non_riesco_a_trovare_l_applica, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
         End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Attenzione)
+        End Try
     End Sub
     Public Shared Function GetApp() As String
-        ' Once skype.ini exists, its text is returned as-is and the fixed locations below are no
-        ' longer checked.
+        ' Once skype.ini holds the path of an existing file, that path is returned and the fixed
+        ' locations below are no longer checked.
         Dim file1 = Path.Combine(Programma.Folder_INI, "skype.ini")
-        If File.Exists(file1) Then
-            Return File.ReadAllText(file1)
+        If File.Exists(file1) AndAlso File.Exists(File.ReadAllText(file1).Trim()) Then
+            Return File.ReadAllText(file1).Trim()
         Else
             Dim f1 = "c:\program files\Skype\Phone\skype.exe"
             If File.Exists(f1) Then
