@@ -13,10 +13,14 @@ Public Class Statistica
 
   ''' <summary>
   ''' Taken by both async adapters around the append and upload, so two background threads do not
-  ''' read and rewrite the same file at once. The Stat_* writers called directly append without
-  ''' taking it.
+  ''' read and rewrite the same file at once.
   ''' </summary>
   Private Shared objStat As New Object
+  ''' <summary>
+  ''' Taken around each append, read and rewrite of a stat file but never across the web call, so
+  ''' a Stat_* writer called directly does not wait for an upload.
+  ''' </summary>
+  Private Shared objFileStat As New Object
   ''' <summary>
   ''' Values are explicit and 42 is not used. The member name, not the number, goes into the record
   ''' through Stat_base.
@@ -247,7 +251,9 @@ Public Class Statistica
     S += ";"
 
     ' Appends; the file is created if it does not exist.
-    My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    SyncLock objFileStat
+      My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    End SyncLock
   End Sub
 
 
@@ -269,7 +275,9 @@ Public Class Statistica
 
     S += ";"
 
-    My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    SyncLock objFileStat
+      My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    End SyncLock
   End Sub
 
   Public Shared Sub Stat_L10(ByVal modulo As E_STATISTICA, ByVal email As String, ByVal codcli As String, ByVal regione As String, ByVal superbonus As Boolean)
@@ -291,7 +299,9 @@ Public Class Statistica
 
     S += ";"
 
-    My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    SyncLock objFileStat
+      My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    End SyncLock
   End Sub
 
   Public Shared Function fromModuloToModuloStat(modulo As Abilitazione.E_BUNDLE) As E_STATISTICA
@@ -351,7 +361,9 @@ Public Class Statistica
     S += "|" & funzione
     S += ";"
 
-    My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    SyncLock objFileStat
+      My.Computer.FileSystem.WriteAllText(nomeFileStat, S, True)
+    End SyncLock
   End Sub
 
   Public Shared Sub Stat_Stat(ByVal email As String, ByVal codcli As String)
@@ -399,7 +411,9 @@ Public Class Statistica
 
     S += ";"
 
-    My.Computer.FileSystem.WriteAllText(nomeFile, S, True)
+    SyncLock objFileStat
+      My.Computer.FileSystem.WriteAllText(nomeFile, S, True)
+    End SyncLock
 
   End Sub
 
@@ -473,8 +487,9 @@ Public Class Statistica
             Case E_STATISTICA.TERMOLOG_SUPERBONUS
                 s = "TERMOLOG"
                 abilitato = IIf(AbilitazioneCache.Cache.AbilitatoSuperBonus(True), "SI", "NO")
-            ' Every TT2_ member lands here, and so does any other member without its own case,
-            ' such as TERMOLOG_GREEN and TERMOLOG_PROGETTOPDC.
+            Case E_STATISTICA.TERMOLOG_GREEN, E_STATISTICA.TERMOLOG_PROGETTOPDC
+                s = "TERMOLOG"
+            ' Every TT2_ member lands here, and so does any other member without its own case.
             Case Else
                 s = "TRAVILOG"
         End Select
@@ -503,8 +518,12 @@ Public Class Statistica
 
     Dim num As Integer
 
+    Dim letti As Integer
     If IO.File.Exists(nomeFile) Then
-      statAll = IO.File.ReadAllText(nomeFile)
+      SyncLock objFileStat
+        statAll = IO.File.ReadAllText(nomeFile)
+      End SyncLock
+      letti = statAll.Length
       Dim a() As String = statAll.Split(";")
       statAll = ""
       For Each s As String In a
@@ -548,16 +567,21 @@ Public Class Statistica
       End If
     End If
 
-    ' Cleared so the check below sees only errors from the rewrite or delete.
-    Err.Clear()
-    'alla fine cancello il vecchio file e lo riscrivo con quelle da eliminare
-    If statEliminare <> "" Then
-      ' The first five entries leave the file here whatever the web call returned; Err was cleared
-      ' above, so a failed call does not stop this step.
-      IO.File.WriteAllText(nomeFile, statEliminare)
-    Else
-      IO.File.Delete(nomeFile)
-    End If
+    SyncLock objFileStat
+      ' Entries appended while the batch was being sent are kept after the unsent ones.
+      Dim ora As String = IO.File.ReadAllText(nomeFile)
+      If ora.Length > letti Then statEliminare &= ora.Substring(letti)
+      ' Cleared so the check below sees only errors from the rewrite or delete.
+      Err.Clear()
+      'alla fine cancello il vecchio file e lo riscrivo con quelle da eliminare
+      If statEliminare <> "" Then
+        ' The first five entries leave the file here whatever the web call returned; Err was
+        ' cleared above, so a failed call does not stop this step.
+        IO.File.WriteAllText(nomeFile, statEliminare)
+      Else
+        IO.File.Delete(nomeFile)
+      End If
+    End SyncLock
 
     ' If the rewrite or delete failed, the file is removed so the same batch is not read again.
     If Err.Number <> 0 Then
