@@ -253,13 +253,9 @@ Public Class Supporto
                 client.DownloadFile(New Uri(String.Concat("https://files.vendor.example/help/epix", CStr(Programma.Versione), "/versionihelp.txt")), tmpFilename)
 
                 If Err.Number = 0 Then
-                    If System.IO.File.Exists(sourcefilename & ".old") Then System.IO.File.Delete(sourcefilename & ".old")
-
-                    ' The current list becomes the .old copy before the new one is copied in.
+                    ' The .old copy is left as it is and the new list is copied in.
                     ' HelpFast_EstraiVersione reads .old as the installed version and
-                    ' versionihelp.txt as the online one. The old .old is deleted first because
-                    ' Rename raises an error when the target exists.
-                    Rename(sourcefilename, sourcefilename & ".old")
+                    ' versionihelp.txt as the online one.
                     If System.IO.File.Exists(sourcefilename) Then System.IO.File.Delete(sourcefilename)
                     FileCopy(tmpFilename, sourcefilename)
                 End If
@@ -323,8 +319,8 @@ Public Class Supporto
         If nomeDelFileSenzaPercorso.Contains("\") Then nomeDelFileSenzaPercorso = Path.GetFileName(nomeDelFileSenzaPercorso)
 
         Dim destinazioneFile As String = Path.Combine(Programma.Folder_Manuale, nomeDelFileSenzaPercorso)
-        Dim versionihelp As String = Path.Combine(Programma.Folder_INI, "versionihelp.txt")
-        Dim versionihelp_old As String = Path.Combine(Programma.Folder_INI, "versionihelp.txt.old")
+        Dim versionihelp As String = Path.Combine(Programma.Folder_INI, "versionimanuale.txt")
+        Dim versionihelp_old As String = Path.Combine(Programma.Folder_INI, "versionimanuale.txt.old")
 
         Dim online As Boolean = False
         Dim infoConnessione As String = ""
@@ -336,21 +332,18 @@ Public Class Supporto
             Dim sourcefilename As String
             Dim tmpFilename As String
 
-            If System.IO.File.Exists(versionihelp) And System.IO.File.Exists(versionihelp_old) Or Not System.IO.File.Exists(destinazioneFile) Then
-                sourcefilename = Path.Combine(Programma.Folder_INI, "versionihelp.txt")
-                tmpFilename = Path.Combine(Programma.Folder_INI, "versionihelp.txt.temp")
+            ' The manual's own list does not exist yet on a first call, so that call also checks.
+            If System.IO.File.Exists(versionihelp) And System.IO.File.Exists(versionihelp_old) Or Not System.IO.File.Exists(versionihelp_old) Or Not System.IO.File.Exists(destinazioneFile) Then
+                sourcefilename = versionihelp
+                tmpFilename = versionihelp & ".temp"
                 Dim client As New WebClient
                 Err.Clear()
-                ' ManualeFast and HelpFast share versionihelp.txt and its .old copy in Folder_INI.
-                ' This list comes from a fixed folder while HelpFast's depends on
-                ' Programma.Versione, so each call replaces the list the other one compares
-                ' against.
+                ' ManualeFast keeps its own list and .old copy in Folder_INI, apart from HelpFast's,
+                ' because this list comes from a fixed folder while HelpFast's depends on
+                ' Programma.Versione.
                 client.DownloadFile(New Uri("https://www.vendor.example/autoupdate/help/epix7/versionihelp.txt"), tmpFilename)
 
                 If Err.Number = 0 Then
-                    If System.IO.File.Exists(sourcefilename & ".old") Then System.IO.File.Delete(sourcefilename & ".old")
-
-                    Rename(sourcefilename, sourcefilename & ".old")
                     If System.IO.File.Exists(sourcefilename) Then System.IO.File.Delete(sourcefilename)
                     FileCopy(tmpFilename, sourcefilename)
                 End If
@@ -359,8 +352,8 @@ Public Class Supporto
                 sourcefilename = String.Concat("https://www.vendor.example/autoupdate/help/epix7/", nomeDelFileSenzaPercorso)
                 tmpFilename = destinazioneFile & ".tmp"
 
-                Dim onlineVersion As Integer = HelpFast_EstraiVersione(nomeDelFileSenzaPercorso, False)
-                Dim currentVersion As Integer = HelpFast_EstraiVersione(nomeDelFileSenzaPercorso, True)
+                Dim onlineVersion As Integer = EstraiVersioneDaLista(nomeDelFileSenzaPercorso, versionihelp)
+                Dim currentVersion As Integer = EstraiVersioneDaLista(nomeDelFileSenzaPercorso, versionihelp_old)
 
                 If (onlineVersion > currentVersion) And (onlineVersion <> 0) Then
                     '-------------------------------------------------
@@ -407,6 +400,21 @@ Public Class Supporto
         For i As Integer = 0 To righe.Length - 1
             Dim dati() As String = righe(i).Split(":"c)
             'versione dati(0) nome dati(1)
+            If dati(1).ToLower = nome Then Return CInt(dati(0))
+        Next
+
+        Return 0
+    End Function
+
+    Private Shared Function EstraiVersioneDaLista(ByVal nome As String, ByVal lista As String) As Integer
+        On Error Resume Next
+
+        If Not File.Exists(lista) Then Return 0
+
+        nome = nome.ToLower
+        Dim righe() As String = File.ReadAllText(lista).Split(ControlChars.Cr)
+        For i As Integer = 0 To righe.Length - 1
+            Dim dati() As String = righe(i).Split(":"c)
             If dati(1).ToLower = nome Then Return CInt(dati(0))
         Next
 
@@ -536,6 +544,7 @@ Public Class Supporto
         If codiceAbilitazione = 0 Then
             '--- codice cliente non trovato
             MsgBox("Attenzione, in questo momento non riesco a leggere il tuo codice cliente. Non è possibile inviare un ticket. Chiudi il programma e riprova.", MsgBoxStyle.Information, "TERMOLOG")
+            main.Dispose()
             Return ""
         End If
 
@@ -873,10 +882,6 @@ Public Class Supporto
             If Directory.Exists(tempPathUnzip) Then Directory.Delete(tempPathUnzip, True)
 
             Dim finalPath As String = Path.Combine(Programma.Folder_CENED_2_0, "jdk-11")
-            ' The old jdk-11 folder has to go before Directory.Move, which fails on an existing
-            ' target. From here until the move succeeds, PercorsoJRM11 does not exist and
-            ' PercorsoJRM falls back to other runtimes.
-            If Directory.Exists(finalPath) Then Directory.Delete(finalPath, True)
 
             status.Avanza("")
             Application.DoEvents()
@@ -895,6 +900,10 @@ Public Class Supporto
 
             ' The archive holds a top-level jdk-11 folder. Only that folder is moved, and the rest
             ' of the extracted folder is deleted below.
+            ' The old jdk-11 folder has to go before Directory.Move, which fails on an existing
+            ' target. Until the move succeeds, PercorsoJRM11 does not exist and
+            ' PercorsoJRM falls back to other runtimes.
+            If Directory.Exists(finalPath) Then Directory.Delete(finalPath, True)
             Directory.Move(Path.Combine(tempPathUnzip, "jdk-11"), finalPath)
 
             ' On any early Return False, the status window is still disposed by the Using block.
