@@ -171,6 +171,7 @@ Public Class Tooltip
         tipInfo.BodyText = body
         tipInfo.BodyImage = immagine
         tipInfo.FooterVisible = footer <> ""
+        tipInfo.FooterText = footer
         tipInfo.Color = DevComponents.DotNetBar.eTooltipColor.Yellow
         If TypeOf controllo Is DevComponents.DotNetBar.ButtonItem Then CType(controllo, DevComponents.DotNetBar.ButtonItem).Tooltip = ""
 
