@@ -23,6 +23,7 @@ Public Module UltimiFilesVarie
         If FD.ShowDialog = DialogResult.OK Then
             Set_FolderProgetti(FD.SelectedPath)
         End If
+        FD.Dispose()
     End Sub
 
     ''' <summary>
