@@ -258,6 +258,7 @@ Public Class Zip
                 End If
               Loop
             Catch ex As Exception
+              Throw
             Finally
               file.Close()
               file.Dispose()
@@ -275,7 +276,7 @@ Public Class Zip
         Next
         archive.Close()
         archive.Dispose()
-        If rinomina Then File.Copy(fileZip, fileZip & ".Decompresso")
+        If rinomina Then File.Copy(fileZip, fileZip & ".Decompresso", True)
         If elimina Then File.Delete(fileZip)
       Else
         archive.Close()
@@ -363,7 +364,7 @@ Public Class Zip
                 End If
                 Try
                   '? ogni tanto legge file di un giga, con dimensione standard?
-                  Dim stre As New FileStream(NomeCompleto, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+                  Dim stre As New FileStream(NomeCompleto, FileMode.Create, FileAccess.ReadWrite)
                   Try
                     ' CType throws if DataStream is not a MemoryStream. That is caught below, sets
                     ' erroredecompressione and skips the entry.
@@ -383,6 +384,8 @@ Public Class Zip
                   stre.Close()
                   stre.Dispose()
                 Catch ex As Exception
+                  erroredecompressione = True
+                  Log.WriteException(ex)
                 End Try
             End Select
 
@@ -407,7 +410,7 @@ Public Class Zip
           archive.Dispose()
           ' The copy runs before the delete, so rinomina and elimina can be combined and a copy is
           ' kept.
-          If rinomina Then File.Copy(fileZip, fileZip & ".Decompresso")
+          If rinomina Then File.Copy(fileZip, fileZip & ".Decompresso", True)
           If elimina Then File.Delete(fileZip)
         Else
           archive.Close()
@@ -459,16 +462,18 @@ Public Class Zip
 
           ' The entry's folders are dropped, and the file lands directly in folderDoveDecomprimo.
           Dim NomeCompleto = Path.Combine(folderDoveDecomprimo, NomeFile)
-          Dim stre As New FileStream(NomeCompleto, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+          Dim stre As New FileStream(NomeCompleto, FileMode.Create, FileAccess.ReadWrite)
+          Try
 
+            Dim ms As MemoryStream = CType(item.DataStream, MemoryStream)
 
-          Dim ms As MemoryStream = CType(item.DataStream, MemoryStream)
-
-          If ms IsNot Nothing Then
-            ms.WriteTo(stre)
-          End If
-          stre.Flush()
-          stre.Close()
+            If ms IsNot Nothing Then
+              ms.WriteTo(stre)
+            End If
+            stre.Flush()
+          Finally
+            stre.Close()
+          End Try
 
         End If
       End If
@@ -512,14 +517,17 @@ Public Class Zip
             NomeFile = IO.Path.GetFileName(item.ItemName)
 
             Dim NomeCompleto = Path.Combine(folderDoveDecomprimo, NomeFile)
-            Dim stre As New FileStream(NomeCompleto, FileMode.OpenOrCreate, FileAccess.ReadWrite)
-            Dim ms As MemoryStream = CType(item.DataStream, MemoryStream)
+            Dim stre As New FileStream(NomeCompleto, FileMode.Create, FileAccess.ReadWrite)
+            Try
+              Dim ms As MemoryStream = CType(item.DataStream, MemoryStream)
 
-            If ms IsNot Nothing Then
-              ms.WriteTo(stre)
-            End If
-            stre.Flush()
-            stre.Close()
+              If ms IsNot Nothing Then
+                ms.WriteTo(stre)
+              End If
+              stre.Flush()
+            Finally
+              stre.Close()
+            End Try
 
             ' vengono letti i file più vecchi, servono prendere il più nuovo
             If NomeFilePresuntoAttendibile = "" Then NomeFilePresuntoAttendibile = item.ItemName
@@ -564,16 +572,18 @@ Public Class Zip
 
 
             Dim NomeCompleto = Path.Combine(folderDoveDecomprimo, NomeFile)
-            Dim stre As New FileStream(NomeCompleto, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            Dim stre As New FileStream(NomeCompleto, FileMode.Create, FileAccess.ReadWrite)
+            Try
 
+              Dim ms As MemoryStream = CType(item.DataStream, MemoryStream)
 
-            Dim ms As MemoryStream = CType(item.DataStream, MemoryStream)
-
-            If ms IsNot Nothing Then
-              ms.WriteTo(stre)
-            End If
-            stre.Flush()
-            stre.Close()
+              If ms IsNot Nothing Then
+                ms.WriteTo(stre)
+              End If
+              stre.Flush()
+            Finally
+              stre.Close()
+            End Try
 
           End If
         Next
@@ -619,21 +629,27 @@ Public Class Zip
   End Function
 
   Private Shared Function AggiungiSottoCartella(ByRef archive As Syncfusion.Compression.Zip.ZipArchive, folder As String, filtro As String) As List(Of IO.FileStream)
-    On Error Resume Next
     Dim streams As New List(Of FileStream)
     If Not IO.Directory.Exists(folder) Then Return streams
 
     Dim FolderImg As New DirectoryInfo(folder)
-    archive.AddDirectory(FolderImg.Name)
-    Dim files() As IO.FileInfo
-    files = FolderImg.GetFiles(filtro)
-    Dim nomeFile As String
-    For Each file In files
-      nomeFile = System.IO.Path.Combine(FolderImg.Name, file.Name)
-      Dim fs = file.OpenRead()
-      archive.AddItem(nomeFile, fs, False, file.Attributes)
-      streams.Add(fs)
-    Next
+    Try
+      archive.AddDirectory(FolderImg.Name)
+      Dim files() As IO.FileInfo
+      files = FolderImg.GetFiles(filtro)
+      Dim nomeFile As String
+      For Each file In files
+        nomeFile = System.IO.Path.Combine(FolderImg.Name, file.Name)
+        Dim fs = file.OpenRead()
+        archive.AddItem(nomeFile, fs, False, file.Attributes)
+        streams.Add(fs)
+      Next
+    Catch
+      For Each item As FileStream In streams
+        item.Close()
+      Next
+      Throw
+    End Try
     Return streams
   End Function
 
