@@ -14,7 +14,9 @@ Public Class ctrCondividiQR
     Public Sub condividi(immagine As String)
         Try
             Dim tempImage As String = Path.Combine(Path.GetTempPath(), "socialTemp.png")
-            inserisciWatermark(immagine).Save(tempImage, ImageFormat.Png)
+            Using immagineWatermark As Image = inserisciWatermark(immagine)
+                immagineWatermark.Save(tempImage, ImageFormat.Png)
+            End Using
 
             immagine = tempImage
 
@@ -23,7 +25,7 @@ Public Class ctrCondividiQR
 
             Dim _linkdropbox As String = uploadTODropBox(immagine)
 
-            ' On an empty link the loading label stays visible and no QR is shown.
+            ' On an empty link the loading label is hidden and no QR is shown.
             If _linkdropbox <> "" Then
                 ' The host swap makes the QR open the file content directly rather than a preview
                 ' page.
@@ -39,34 +41,41 @@ Public Class ctrCondividiQR
                 imageBarcode.Save(tempQRCode, ImageFormat.Png)
 
                 lblCaricamento.Visible = False
+                Dim vecchiaImmagine As Image = pictureBoxQR.Image
                 pictureBoxQR.Image = imageBarcode
+                If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
                 pictureBoxQR.Visible = True
+            Else
+                lblCaricamento.Visible = False
             End If
         Catch ex As Exception
-            ' Errors only reach the debug output.
+            ' Errors go to the debug output and are shown to the user.
             Debug.WriteLine(ex.ToString)
+            lblCaricamento.Visible = False
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
 
 
     Private Function uploadTODropBox(_fileOrigine As String) As String
-        Dim _process As New Process()
-        _process.StartInfo.FileName = Path.Combine(Programma.Folder_Eseguibile(), "DropBox", "DropboxUpload.exe")
-        ' Each argument is wrapped in quotes so a path containing spaces reaches the helper as one
-        ' argument, in the order _cc, ID, file.
-        _process.StartInfo.Arguments = """" & _cc & """" & " " & """" & ID & """" & " " & """" & _fileOrigine & """"
-        _process.Start()
-        ' Blocks the calling thread until the helper exits; the link file is read only afterwards.
-        _process.WaitForExit()
-        If _process.ExitCode = 0 Then 'errcode 0 = ok
-            Dim tempFileNameDrpAddr As String = Path.Combine(Path.GetTempPath(), "drpAddr.txt")
-            ' The link is returned only when the exit code is 0 and drpAddr.txt exists; otherwise
-            ' the result is empty.
-            If File.Exists(tempFileNameDrpAddr) Then
-                Return File.ReadAllText(tempFileNameDrpAddr)
+        Using _process As New Process()
+            _process.StartInfo.FileName = Path.Combine(Programma.Folder_Eseguibile(), "DropBox", "DropboxUpload.exe")
+            ' Each argument is wrapped in quotes so a path containing spaces reaches the helper as one
+            ' argument, in the order _cc, ID, file.
+            _process.StartInfo.Arguments = """" & _cc & """" & " " & """" & ID & """" & " " & """" & _fileOrigine & """"
+            _process.Start()
+            ' Blocks the calling thread until the helper exits; the link file is read only afterwards.
+            _process.WaitForExit()
+            If _process.ExitCode = 0 Then 'errcode 0 = ok
+                Dim tempFileNameDrpAddr As String = Path.Combine(Path.GetTempPath(), "drpAddr.txt")
+                ' The link is returned only when the exit code is 0 and drpAddr.txt exists; otherwise
+                ' the result is empty.
+                If File.Exists(tempFileNameDrpAddr) Then
+                    Return File.ReadAllText(tempFileNameDrpAddr)
+                End If
             End If
-        End If
+        End Using
         Return String.Empty
     End Function
 
@@ -102,6 +111,8 @@ Public Class ctrCondividiQR
         Dim posY = returnValue.Height - waterMarkingLogo.Height - 50
 
         grafica.DrawImage(waterMarkingLogo, posX, posY)
+        grafica.Dispose()
+        waterMarkingLogo.Dispose()
 
         Return returnValue
     End Function
