@@ -200,8 +200,8 @@ Public Class ctrFileRecenti
         Next
 
         ' Rows need the Tipo width reduced when the panel shows a vertical scroll bar.
-        ResizeCtrFiles()
         PanelFile.ResumeLayout()
+        ResizeCtrFiles()
         Me.PanelFile.Visible = True
 
     End Sub
@@ -562,7 +562,7 @@ Public Class ctrFileRecenti
     Private Sub BackgroundWorkerAbilitazione_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerFile.RunWorkerCompleted
 
         On Error Resume Next
-        If e.Cancelled Then
+        If e.Cancelled OrElse RileggiFile Then
             If RileggiFile = True Then
                 RileggiFile = False
                 ' Reload the page selected now, not the one whose load was cancelled.
