@@ -75,7 +75,11 @@ Public Class ctrImmaginiPDF
             WorkerImportazione = New BackgroundWorker
             WorkerImportazione.WorkerSupportsCancellation = True
         End If
-        If WorkerImportazione.IsBusy Then WorkerImportazione.CancelAsync()
+        If WorkerImportazione.IsBusy Then
+            WorkerImportazione.CancelAsync()
+            WorkerImportazione = New BackgroundWorker
+            WorkerImportazione.WorkerSupportsCancellation = True
+        End If
 
         Me.PanelImmagini.Visible = False
         Me.tblImporta.Visible = True
@@ -88,6 +92,9 @@ Public Class ctrImmaginiPDF
         On Error Resume Next
 
         Me.ItemPanelImmagini.SuspendLayout()
+        For Each bi As DevComponents.DotNetBar.ButtonItem In Me.ItemPanelImmagini.Items
+            If TypeOf bi.Tag Is Image Then CType(bi.Tag, Image).Dispose()
+        Next
         Me.ItemPanelImmagini.Items.Clear()
 
         ' Nothing or an empty list leaves the panel empty, and CaricamentoCompletato is still
@@ -173,9 +180,10 @@ Public Class ctrImmaginiPDF
     Private Sub salvaImmagine(img As Image, nomeFile As String)
         On Error Resume Next
 
+        immagineSelezionata = ""
         img.Save(nomeFile, Imaging.ImageFormat.Png)
-        ' The path is published only if the file is really on disk after the save.
-        If File.Exists(nomeFile) Then immagineSelezionata = nomeFile
+        ' The path is published only if the save succeeded and the file is really on disk.
+        If Err.Number = 0 AndAlso File.Exists(nomeFile) Then immagineSelezionata = nomeFile
     End Sub
 
     Public Event CaricamentoIniziato As EventHandler
