@@ -49,7 +49,9 @@ Public Class ctrNovitaAutoupdate
         Dim stickerArea As New Rectangle(location, stickerSize)
 
         e.Graphics.FillRectangle(brushGiallo, stickerArea)
-        e.Graphics.DrawString("NEW!", New Font("Arial", 10), Brushes.Black, stickerArea, format)
+        Using fontSticker As New Font("Arial", 10)
+            e.Graphics.DrawString("NEW!", fontSticker, Brushes.Black, stickerArea, format)
+        End Using
         pnl = Nothing
     End Sub
     Private Sub InitForm()
@@ -62,6 +64,9 @@ Public Class ctrNovitaAutoupdate
     Public Sub New_Load()
         ProgressBar1.Visible = True
         pnlNovità.Visible = False
+        For i As Integer = pnlNovità.Controls.Count - 1 To 0 Step -1
+            pnlNovità.Controls(i).Dispose()
+        Next
         pnlNovità.Controls.Clear()
         BackgroundWorker1.RunWorkerAsync()
     End Sub
