@@ -96,6 +96,7 @@ Public Class ctrTryNBuyCheckContratto
         Dim f As New frmYouTube
         f.url = url
         f.ShowDialog(Me)
+        f.Dispose()
 
     End Sub
 
@@ -113,6 +114,7 @@ Public Class ctrTryNBuyCheckContratto
         Dim f As New frmYouTube
         f.url = url
         f.ShowDialog(Me)
+        f.Dispose()
     End Sub
     ''' <summary>
     ''' Unticking keeps the last tick time; only a new tick updates dataCondizioni.
