@@ -44,11 +44,16 @@ Public Class frmCondividi
     Private Sub condividi(immagine As String)
         Try
             Dim _fileWatermark As String = Path.Combine(Path.GetTempPath(), "socialTemp.png")
-            inserisciWatermark(immagine).Save(_fileWatermark, ImageFormat.Png)
+            Using imgWatermark As Image = inserisciWatermark(immagine)
+                imgWatermark.Save(_fileWatermark, ImageFormat.Png)
+            End Using
             immagine = _fileWatermark
             lblCaricamento.Visible = True
             Dim url As String = uploadTODropBox(immagine)
-            If url = "" Then Exit Sub
+            If url = "" Then
+                lblCaricamento.Visible = False
+                Exit Sub
+            End If
             url = url.Replace("www.dropbox.com", "dl.dropboxusercontent.com")
             Dim qrCode As New PdfQRBarcode()
             qrCode.Text = url
@@ -73,25 +78,28 @@ Public Class frmCondividi
             PictureBox1.Refresh()
         Catch ex As Exception
             Debug.WriteLine(ex.ToString())
+            lblCaricamento.Visible = False
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
     Private Function uploadTODropBox(_fileOrigine As String) As String
-        Dim DropBoxProcess As New Process()
-        DropBoxProcess.StartInfo.FileName = Path.Combine(Programma.Folder_Eseguibile(), "DropBox", "DropboxUpload.exe")
-        ' Each argument is quoted so a path with spaces stays one argument.
-        DropBoxProcess.StartInfo.Arguments = """" & _cc & """ """ & CStr(ID) & """ """ & _fileOrigine & """"
-        DropBoxProcess.Start()
-        ' This blocks the UI thread until the helper exits.
-        DropBoxProcess.WaitForExit()
-        ' A non-zero exit code, or a zero one with no drpAddr.txt in the temp folder, yields an
-        ' empty string.
-        If DropBoxProcess.ExitCode = 0 Then
-            Dim _fileDropBoxAddress As String = Path.Combine(Path.GetTempPath(), "drpAddr.txt")
-            If File.Exists(_fileDropBoxAddress) Then Return File.ReadAllText(_fileDropBoxAddress)
-        Else
-            Return ""
-        End If
+        Using DropBoxProcess As New Process()
+            DropBoxProcess.StartInfo.FileName = Path.Combine(Programma.Folder_Eseguibile(), "DropBox", "DropboxUpload.exe")
+            ' Each argument is quoted so a path with spaces stays one argument.
+            DropBoxProcess.StartInfo.Arguments = """" & _cc & """ """ & CStr(ID) & """ """ & _fileOrigine & """"
+            DropBoxProcess.Start()
+            ' This blocks the UI thread until the helper exits.
+            DropBoxProcess.WaitForExit()
+            ' A non-zero exit code, or a zero one with no drpAddr.txt in the temp folder, yields an
+            ' empty string.
+            If DropBoxProcess.ExitCode = 0 Then
+                Dim _fileDropBoxAddress As String = Path.Combine(Path.GetTempPath(), "drpAddr.txt")
+                If File.Exists(_fileDropBoxAddress) Then Return File.ReadAllText(_fileDropBoxAddress)
+            Else
+                Return ""
+            End If
+        End Using
         Return ""
     End Function
 
@@ -165,7 +173,9 @@ Public Class frmCondividi
         SaveFileDialog1.OverwritePrompt = True
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' Copies the original file, without the watermark or QR code.
+            Err.Clear()
             FileCopy(pImmagine, SaveFileDialog1.FileName)
+            If Err.Number <> 0 Then MessageBox.Show(Err.Description)
         End If
     End Sub
 End Class
