@@ -212,7 +212,7 @@ Public Class frmFAQnew
                 ' Each line is split on "|": field 1 is the section tag matched against testo, and
                 ' fields 0, 2 and 3 go to init.
                 campi = linea.Split("|"c)
-                If campi(1) = testo Then
+                If campi.Length > 3 AndAlso campi(1) = testo Then
                     ' idx is not reset between passes, so numbering carries on, e.g. two videos
                     ' are "1." and "2." and the first text entry is "3.".
                     controlli(idx).init((idx + 1).ToString() + ". ", campi(2), campi(3), campi(0), Me.Modulo)
