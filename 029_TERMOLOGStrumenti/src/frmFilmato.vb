@@ -70,7 +70,7 @@ Public Class frmFilmato
         'Filmato
         link = ""
 
-        ' PONTIFEM, FOTOVOLTAICO and SOLARETERMICO have no case here, so their link stays empty.
+        ' PONTIFEM, FOTOVOLTAICO and SOLARETERMICO have no video of their own, so they use the general one.
         Select Case Modulo
             Case E_FILMATO.CONTABILIZZAZIONE
                 link = "http://www.videoguide.example/video_epix6_contabilizzazione/video_epix6_contabilizzazione.aspx?email=[email]&programma=[programma]&dimensioni=[dimensioni]"
@@ -78,7 +78,7 @@ Public Class frmFilmato
                 link = "http://www.videoguide.example/video.aspx?email=[email]&programma=[programma]&dimensioni=[dimensioni]&v=bI8zs8ohIeg&"
             Case E_FILMATO.LIBRETTO
                 link = "http://www.videoguide.example/video_epix5_libretto/video_epix5_libretto.aspx?email=[email]&programma=[programma]&dimensioni=[dimensioni]"
-            Case E_FILMATO.NONASSEGNATO
+            Case E_FILMATO.NONASSEGNATO, E_FILMATO.PONTIFEM, E_FILMATO.FOTOVOLTAICO, E_FILMATO.SOLARETERMICO
                 link = "http://www.videoguide.example/video_epix6/video_epix6.aspx?email=[email]&programma=[programma]&dimensioni=[dimensioni]"
             Case E_FILMATO.RETIGAS
                 link = "http://www.videoguide.example/video_epix6/video_epix6.aspx?email=[email]&programma=[programma]&dimensioni=[dimensioni]"
