@@ -6,6 +6,8 @@ Public Class frmMsgBox
 
     Private Property pMessaggio As E_MESSAGGIO
 
+    Private pNascondi As Boolean
+
     Public Enum E_MESSAGGIO
 
         DIAGNOSI_NORMALIZZA = 1
@@ -38,6 +40,7 @@ Public Class frmMsgBox
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     Private Sub frmMsgBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If pNascondi Then Me.Close()
     End Sub
 
 #Region "EVENTI MENU INFERIORI (OK-Annulla)"
@@ -81,7 +84,7 @@ Public Class frmMsgBox
             If (tMSG = "1") Then '' nascondi msg box
 
                 'nascondila
-                Me.Close()
+                pNascondi = True
 
             End If
 
