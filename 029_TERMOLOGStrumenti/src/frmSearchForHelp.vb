@@ -3,6 +3,7 @@ Imports Microsoft.Web.WebView2.Core
 Public Class frmSearchForHelp
 
   Private pIndirizzo As String
+  Private pNavigabile As Boolean
 
   Public Property Indirizzo As String
     Get
@@ -26,6 +27,7 @@ Public Class frmSearchForHelp
     Else
       pConnesso = False
     End If
+    pNavigabile = pConnesso
 
     If (pConnesso) Then
       Me.Cursor = Cursors.WaitCursor
@@ -36,7 +38,7 @@ Public Class frmSearchForHelp
   Private Sub naviga()
     ' Reached from both Shown and initialization completion, so it navigates once CoreWebView2
     ' exists, whichever comes first. The earlier call does nothing.
-    If Not (IsNothing(WebView21)) AndAlso Not (IsNothing(WebView21.CoreWebView2)) Then
+    If pNavigabile AndAlso Not (IsNothing(WebView21)) AndAlso Not (IsNothing(WebView21.CoreWebView2)) Then
       WebView21.CoreWebView2.Navigate(pIndirizzo)
       Panel1.Visible = False
       Application.DoEvents()
@@ -60,10 +62,17 @@ Public Class frmSearchForHelp
     'Cartella in cui saranno memorizzati i metodi di autenticazione
     Dim userFolder = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
     'Nella cartella dati dell'utente vado a memorizzare gli elementi dei parametri da trattare per l'autenticazione, password, cookies...
-    Dim webView2Environment As CoreWebView2Environment = CoreWebView2Environment.CreateAsync(Nothing, userFolder, webView2EnvironmentOptions).Result
-    ' This call is not awaited. Completion raises CoreWebView2InitializationCompleted, which
-    ' navigates.
-    WebView21.EnsureCoreWebView2Async(webView2Environment)
+    CreaAmbienteWebView2(webView2EnvironmentOptions, userFolder)
+  End Sub
+
+  Private Async Sub CreaAmbienteWebView2(webView2EnvironmentOptions As CoreWebView2EnvironmentOptions, userFolder As String)
+    Try
+      Dim webView2Environment As CoreWebView2Environment = Await CoreWebView2Environment.CreateAsync(Nothing, userFolder, webView2EnvironmentOptions)
+      ' This call is not awaited. Completion raises CoreWebView2InitializationCompleted, which
+      ' navigates.
+      WebView21.EnsureCoreWebView2Async(webView2Environment)
+    Catch
+    End Try
   End Sub
 
   Private Sub WebView1_IsLoadingChanged(sender As Object, e As EventArgs)
