@@ -432,9 +432,13 @@ Public Class frmTicketNew
         ' back.
         If _idTicket > 0 Then
             w4.setToken(WebServiceRalvaLin.clWS.Crittografa(txt_CodiceCliente.Text), WebServiceRalvaLin.clWS.Crittografa(txtCodiceInvio.Text))
+        Else
+            Me.Cursor = Cursors.Arrow
+            MsgBox("Non è stato possibile inviare il ticket. Riprova più tardi", vbInformation, My.Resources.Attenzione)
+            Return False
         End If
 
-        ' FileRichiesto and the True result are set on every path, whatever the web call returned.
+        ' FileRichiesto and the True result are set only when a positive ticket id came back.
         _fileRichiesto = True
 
         Me.Cursor = Cursors.Arrow
