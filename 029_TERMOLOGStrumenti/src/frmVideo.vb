@@ -30,15 +30,20 @@ Public Partial Class frmVideo
         Dim userFolder As Object = System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData)
 
 
-        ' Result blocks the UI thread until the environment exists. The proxy arguments and the
+        ' The environment is created without blocking the UI thread. The proxy arguments and the
         ' LocalApplicationData folder apply to every page loaded here.
-        Dim environment = Microsoft.Web.WebView2.Core.CoreWebView2Environment.CreateAsync(Nothing, CStr(userFolder), envOptions).Result
-
-
-        ' Not awaited. Navigation runs from Shown or from InitializationCompleted, whichever finds
+        ' Navigation runs from Shown or from InitializationCompleted, whichever finds
         ' CoreWebView2 ready.
-        WebView21.EnsureCoreWebView2Async(environment)
+        InizializzaWebView(CStr(userFolder), envOptions)
 
+    End Sub
+
+    Private Async Sub InizializzaWebView(ByVal userFolder As String, ByVal envOptions As Microsoft.Web.WebView2.Core.CoreWebView2EnvironmentOptions)
+        Try
+            Dim environment = Await Microsoft.Web.WebView2.Core.CoreWebView2Environment.CreateAsync(Nothing, userFolder, envOptions)
+            Await WebView21.EnsureCoreWebView2Async(environment)
+        Catch
+        End Try
     End Sub
 
 
