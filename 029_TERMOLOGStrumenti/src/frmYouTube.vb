@@ -43,16 +43,22 @@ Public Class frmYouTube
         Dim userFolder As Object = System.Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData)
 
 
-        ' Result blocks the UI thread until the environment exists.
-        Dim environment = Microsoft.Web.WebView2.Core.CoreWebView2Environment.CreateAsync(Nothing, CStr(userFolder), envOptions).Result
-
-
-        WebView21.EnsureCoreWebView2Async(environment)
+        ' The environment is created without blocking the UI thread.
+        InizializzaWebView(CStr(userFolder), envOptions)
 
 
     End Sub
 
+    Private Async Sub InizializzaWebView(ByVal userFolder As String, ByVal envOptions As Microsoft.Web.WebView2.Core.CoreWebView2EnvironmentOptions)
+        Try
+            Dim environment = Await Microsoft.Web.WebView2.Core.CoreWebView2Environment.CreateAsync(Nothing, userFolder, envOptions)
+            Await WebView21.EnsureCoreWebView2Async(environment)
+        Catch
+        End Try
+    End Sub
+
     Private Sub WebView21_CoreWebView2InitializationCompleted(ByVal sender As Object, ByVal e As Microsoft.Web.WebView2.Core.CoreWebView2InitializationCompletedEventArgs) Handles WebView21.CoreWebView2InitializationCompleted
+        If Not e.IsSuccess Then Return
         ' Set before the first navigation, so no page ever shows the default context menu.
         WebView21.CoreWebView2.Settings.AreDefaultContextMenusEnabled = False
         MostraURL()
