@@ -77,9 +77,11 @@ Public Module [google]
     ' Any mismatch leaves both values at 0, so 0,0 also means "not found".
     If Not (url.ToLower.Contains("www.google.com/maps/")) Then Exit Sub
     If Not (url.Contains("@")) Then Exit Sub
-    ' Reads the two comma-separated values right after "@". For example ".../maps/@45.5,9.2,17z"
-    ' gives 45.5 and 9.2, and a non-numeric part stays 0.
-    Dim pParametri() As String = url.Substring(url.IndexOf("@") + 1).Split(","c)
+    ' Reads the two comma-separated values right after "@", or after "center=" when present. For
+    ' example ".../maps/@45.5,9.2,17z" gives 45.5 and 9.2, and a non-numeric part stays 0.
+    Dim pTesto As String = url.Substring(url.IndexOf("@") + 1)
+    If pTesto.Contains("center=") Then pTesto = pTesto.Substring(pTesto.IndexOf("center=") + 7).Replace("%2C", ",").Replace("%2c", ",")
+    Dim pParametri() As String = pTesto.Split(","c, "&"c)
     If pParametri.Length < 2 Then Exit Sub
     If IsNumeric(pParametri(0)) Then
       Latitudine = Val(pParametri(0))
