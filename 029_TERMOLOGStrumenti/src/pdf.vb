@@ -14,11 +14,13 @@ Public Class pdf
         Dim _PdfLoadedDocument As PdfLoadedDocument = New PdfLoadedDocument(nomeFilePDF)
         If _PdfLoadedDocument IsNot Nothing Then
             GetNumPages = _PdfLoadedDocument.Pages.Count
+            _PdfLoadedDocument.Close(True)
         Else
             GetNumPages = 0
         End If
         Exit Function
 errore:
+        If _PdfLoadedDocument IsNot Nothing Then _PdfLoadedDocument.Close(True)
         GetNumPages = 0
         Exit Function
     End Function
@@ -60,10 +62,13 @@ errore:
             x += 1
         Next
         pdfViewerControl1.Dispose()
+        _PdfLoadedDocument.Close(True)
 
         Exit Function
 ' Any error discards everything collected so far and returns an empty list.
 errore:
+        If pdfViewerControl1 IsNot Nothing Then pdfViewerControl1.Dispose()
+        If _PdfLoadedDocument IsNot Nothing Then _PdfLoadedDocument.Close(True)
         EstraiImmaginiToImageList = New List(Of Image)
         Exit Function
     End Function
@@ -92,9 +97,12 @@ errore:
             x += 1
         Next
         pdfViewerControl1.Dispose()
+        _PdfLoadedDocument.Close(True)
 
         Exit Function
 errore:
+        If pdfViewerControl1 IsNot Nothing Then pdfViewerControl1.Dispose()
+        If _PdfLoadedDocument IsNot Nothing Then _PdfLoadedDocument.Close(True)
         EstraiImmaginiToImageList = New List(Of Image)
         Exit Function
     End Function
