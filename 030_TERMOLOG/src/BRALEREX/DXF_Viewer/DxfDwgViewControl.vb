@@ -39,7 +39,7 @@ Namespace BRALEREX.DXF_Viewer
         Private scaleFactor As Double = 1.0
         Private _mouseDown As Boolean
         ''' <summary>
-        ''' Empty until a model with one of the listed InsUnits is assigned; the hint then shows
+        ''' Empty unless the assigned model has one of the listed InsUnits; the hint then shows
         ''' only the number.
         ''' </summary>
         Dim um As String = ""
@@ -78,9 +78,11 @@ Namespace BRALEREX.DXF_Viewer
                 Me.model = value
                 If Me.model IsNot Nothing Then
                     gdiGraphics3D.CreateDrawables(Me.model)
+                    Me._bounds = New Bounds3D()
                     gdiGraphics3D.BoundingBox(Me._bounds, Me.modelTransform)
                     Me.CalculateTo2DTransform()
                     Me.pctAnteprima.Invalidate()
+                    um = ""
                     If Not value.Header Is Nothing Then
                         Select Case value.Header.InsUnits
                             Case DrawingUnits.Centimeters : um = "centimetri"
@@ -172,7 +174,7 @@ Namespace BRALEREX.DXF_Viewer
                     Case TypeOf entity Is DxfMLine
                         Dim mLine As DxfMLine = entity
                         ' Assume one segment for simplicity
-                        Dim length As Double = mLine.Segments(0).Direction.GetLength()
+                        Dim length As Double = (mLine.Segments(1).Position - mLine.Segments(0).Position).GetLength()
                         ToolTip1.SetToolTip(Me.pctAnteprima, length.ToString("N5") & " " & um)
                     Case TypeOf entity Is DxfXLine
                         ' Infinite line, can't really give a length.
@@ -181,12 +183,12 @@ Namespace BRALEREX.DXF_Viewer
                         Dim polyline2D As DxfPolyline2D = entity
                         Dim length As Double = 0
                         Dim Indice As Integer = 0
-                        ' Indice wraps to 0 on the last vertex, so with 3 vertices the pairs are
-                        ' (0,1), (1,2), (2,0).
+                        ' Indice wraps to 0 on the last vertex of a closed polyline, so with 3 vertices
+                        ' the pairs are (0,1), (1,2), (2,0).
                         For i = 0 To polyline2D.Vertices.Count - 1
                             Indice += 1
-                            If Indice = polyline2D.Vertices.Count Then Indice = 0
-                            length = System.Math.Max(length, New Segment2D(polyline2D.Vertices(i).Position, polyline2D.Vertices(Indice).Position).GetLength())
+                            If Indice = polyline2D.Vertices.Count Then Indice = If(polyline2D.Closed, 0, i)
+                            length += New Segment2D(polyline2D.Vertices(i).Position, polyline2D.Vertices(Indice).Position).GetLength()
                         Next
                         ToolTip1.SetToolTip(Me.pctAnteprima, String.Format("Lunghezza totale polilinea: {0} {1}", length.ToString("N5"), um))
                     Case TypeOf entity Is DxfPolyline3D
@@ -195,8 +197,8 @@ Namespace BRALEREX.DXF_Viewer
                         Dim Indice As Integer = 0
                         For i = 0 To polyline3D.Vertices.Count - 1
                             Indice += 1
-                            If Indice = polyline3D.Vertices.Count Then Indice = 0
-                            length = System.Math.Max(length, New Segment3D(polyline3D.Vertices(i).Position, polyline3D.Vertices(Indice).Position).GetLength())
+                            If Indice = polyline3D.Vertices.Count Then Indice = If(polyline3D.Closed, 0, i)
+                            length += New Segment3D(polyline3D.Vertices(i).Position, polyline3D.Vertices(Indice).Position).GetLength()
                         Next
                         ToolTip1.SetToolTip(Me.pctAnteprima, String.Format("Lunghezza totale polilinea: {0} {1}", length.ToString("N5"), um))
                     Case TypeOf entity Is DxfLwPolyline
@@ -205,8 +207,8 @@ Namespace BRALEREX.DXF_Viewer
                         Dim Indice As Integer = 0
                         For i = 0 To lwPolyline.Vertices.Count - 1
                             Indice += 1
-                            If Indice = lwPolyline.Vertices.Count Then Indice = 0
-                            length = System.Math.Max(length, New Segment2D(lwPolyline.Vertices(i).Position, lwPolyline.Vertices(Indice).Position).GetLength())
+                            If Indice = lwPolyline.Vertices.Count Then Indice = If(lwPolyline.Closed, 0, i)
+                            length += New Segment2D(lwPolyline.Vertices(i).Position, lwPolyline.Vertices(Indice).Position).GetLength()
                         Next
                         ToolTip1.SetToolTip(Me.pctAnteprima, String.Format("Lunghezza totale polilinea: {0} {1}", length.ToString("N5"), um))
                 End Select
