@@ -340,7 +340,7 @@ Partial Class DXFViewer
         'FileSystemWatcher1
         '
         Me.FileSystemWatcher1.EnableRaisingEvents = True
-        Me.FileSystemWatcher1.Filter = "*.dxf;*.dwg;*.bmp;*.jpg"
+        Me.FileSystemWatcher1.Filter = "*.*"
         Me.FileSystemWatcher1.SynchronizingObject = Me
         '
         'BackgroundWorker1
