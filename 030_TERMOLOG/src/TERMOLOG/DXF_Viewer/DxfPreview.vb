@@ -104,7 +104,7 @@ Public Class DxfPreview
                 Dim nl_he As Single = d_he
                 Dim top As Integer = 0
                 If nl_wi > d_wi Then
-                    nl_he = d_wi / nl_wi * fil.Height
+                    nl_he = d_wi / nl_wi * nl_he
                     nl_wi = d_wi / nl_wi * nl_wi
                     top = d_he - nl_he
                     If top > 0 Then
@@ -168,7 +168,9 @@ Public Class DxfPreview
         b.Save(fileimg, ImageFormat.Jpeg)
         pct.SizeMode = PictureBoxSizeMode.CenterImage
         ' The control gets its own copy so the working bitmap can be disposed at once.
+        Dim vecchiaImmagine As Image = pct.Image
         pct.Image = b.Clone
+        If vecchiaImmagine IsNot Nothing Then vecchiaImmagine.Dispose()
         g.Dispose()
         b.Dispose()
         b = Nothing
@@ -255,12 +257,12 @@ Public Class DxfPreview
                 Dim nl_wi As Single
                 Dim nl_he As Single
                 ' Landscape images are fitted to the width first. With 200x150 free space, a
-                ' 400x200 image becomes 200x100 and top is (150 - 100 - 20) / 2 = 15, so it is
-                ' drawn at y 35.
+                ' 400x200 image becomes 200x100 and top is (150 - 100) / 2 = 25, so it is
+                ' drawn at y 45.
                 If fil.Width > fil.Height Then
                     nl_wi = d_wi
                     nl_he = d_wi * fil.Height / fil.Width
-                    top = d_he - nl_he - d_top
+                    top = d_he - nl_he
                     top = top / 2
                 Else
                     nl_wi = d_he / fil.Height * fil.Width
@@ -268,7 +270,7 @@ Public Class DxfPreview
                 End If
 
                 If nl_wi > d_wi Then
-                    nl_he = d_wi / nl_wi * fil.Height
+                    nl_he = d_wi / nl_wi * nl_he
                     nl_wi = d_wi / nl_wi * nl_wi
                     top = d_he - nl_he
                     If top > 0 Then
@@ -429,8 +431,10 @@ Public Class DxfPreview
             strFmt2.Alignment = StringAlignment.Center
             Dim dx As Single = g.VisibleClipBounds.Width
             Dim dy As Single = g.VisibleClipBounds.Height
-            g.DrawLine(New Pen(Color.Red, 2), 0, 0, dx, dy)
-            g.DrawLine(New Pen(Color.Red, 2), 0, dy, dx, 0)
+            Dim pRosso As New Pen(Color.Red, 2)
+            g.DrawLine(pRosso, 0, 0, dx, dy)
+            g.DrawLine(pRosso, 0, dy, dx, 0)
+            pRosso.Dispose()
         End If
         b.Save(fileimg, ImageFormat.Jpeg)
         pct.SizeMode = PictureBoxSizeMode.CenterImage
