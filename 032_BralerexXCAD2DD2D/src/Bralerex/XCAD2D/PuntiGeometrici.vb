@@ -46,6 +46,14 @@ Public Class PuntiGeometrici
         ' is not advanced and the list stays as it is.
         If reader.Name = "PuntiGeometrici" Then
             reader.ReadStartElement("PuntiGeometrici")
+            ' When the serializer's own element encloses the one written by WriteXml, step into
+            ' the inner element as well.
+            Dim bInterno As Boolean = False
+            reader.MoveToContent()
+            If reader.Name = "PuntiGeometrici" Then
+                reader.ReadStartElement("PuntiGeometrici")
+                bInterno = True
+            End If
             Dim mePunto As PointF
             ' The four box elements must appear in this order: Left, Top, Width, Height. Val reads
             ' a dot as the decimal separator and skips spaces, so Val(" 1.5") gives 1.5.
@@ -68,6 +76,7 @@ Public Class PuntiGeometrici
             End While
 
             reader.ReadEndElement()
+            If bInterno Then reader.ReadEndElement()
         End If
     End Sub
 
