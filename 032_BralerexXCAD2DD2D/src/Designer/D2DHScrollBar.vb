@@ -19,9 +19,10 @@ Namespace Designer
             ' The top is raised by LargeChange - 1 because scrolling only reaches Maximum -
             ' LargeChange + 1. For min 0, max 1000 and factor 0.1, LargeChange is 100, Maximum is
             ' 1099, and the top reachable Value is 1000.
-            LargeChange = CInt((piMax - piMin) * piScrollFactor)
+            Dim liLargeChange As Integer = CInt((piMax - piMin) * piScrollFactor)
             Minimum = piMin
-            Maximum = piMax + LargeChange - 1
+            Maximum = piMax + liLargeChange - 1
+            LargeChange = liLargeChange
         End Sub
 
 #End Region
