@@ -18,11 +18,12 @@ Namespace Designer
         Public Sub SetScrollBarValue(ByVal piMin As Integer, ByVal piMax As Integer, ByVal piScrollFactor As Single)
             ' A zero or negative range leaves the previous bounds and LargeChange as they were.
             If (piMax - piMin) <= 0 Then Exit Sub
-            LargeChange = CInt((piMax - piMin) * piScrollFactor)
+            Dim iLargeChange As Integer = CInt((piMax - piMin) * piScrollFactor)
             Minimum = piMin
             ' The offset makes piMax the top Value reachable by scrolling. For min 0, max 500 and
             ' factor 0.2, LargeChange is 100 and Maximum is 599.
-            Maximum = piMax + LargeChange - 1
+            Maximum = piMax + iLargeChange - 1
+            LargeChange = iLargeChange
         End Sub
 
 #End Region
