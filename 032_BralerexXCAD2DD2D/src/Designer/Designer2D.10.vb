@@ -125,8 +125,9 @@ Namespace Designer
                                 mStatus = nmDesigner2DStatus.Normal
                                 mFlagResetCenterSelection = True
                                 CheckSelection()
+                                RaiseEvent eActionDoneMouseUp(_d)
 
-                            ' Like the north-west handle, this case raises no eActionDoneMouseUp.
+                            ' Like the north-west handle, this case raises eActionDoneMouseUp.
                             Case nmDesigner2DStatus.StretchingNord
                                 Dim _startPointX As Single = mSelectionShape.StretchNordPoint.X
                                 Dim _startPointY As Single = mSelectionShape.StretchNordPoint.Y
@@ -142,6 +143,7 @@ Namespace Designer
                                 mStatus = nmDesigner2DStatus.Normal
                                 mFlagResetCenterSelection = True
                                 CheckSelection()
+                                RaiseEvent eActionDoneMouseUp(_d)
 
                             Case nmDesigner2DStatus.StretchingNordEst
                                 Dim _startPointX As Single = mSelectionShape.StretchNordEstPoint.X
@@ -753,13 +755,14 @@ Namespace Designer
                                     Next
                                 End If
 
+                                _selectionRectRegion.Dispose()
+
                                 mStatus = nmDesigner2DStatus.Normal
                                 RaiseEvent eSelected()
-                                ' The rectangle is anchored at the drag start point (_rx1, _ry1),
-                                ' not at the top-left corner used for the region. After a drag up
-                                ' or to the left, listeners get the start corner with a positive
+                                ' The rectangle is anchored at the top-left corner used for the
+                                ' region, whatever the drag direction, with a positive
                                 ' width and height.
-                                RaiseEvent eRettangoloSelezioneTerminato(New Rectangle(_rx1, _ry1, _w, _h))
+                                RaiseEvent eRettangoloSelezioneTerminato(New Rectangle(Math.Min(_rx1, _rx2), Math.Min(_ry1, _ry2), _w, _h))
                         End Select
 
                         ' This and eMouseUp run after every Design status. They do not run in
