@@ -35,6 +35,8 @@ Partial Public Class Designer2D
             (rbVertical.GetVirtualDimension(PaperHeight) - picMain.Height + 2 * mDefaultConfiguration.MarginY)) + _
             mDefaultConfiguration.MarginY
 
+            Me.Refresh()
+
         Catch ex As Exception
             ' Every method rethrows a plain Exception holding only its own name prefixed to the
             ' message, with no inner exception attached. Nested calls stack the prefixes, e.g.
@@ -109,6 +111,7 @@ Partial Public Class Designer2D
 
             Dim myDeleteAction As New D2D.Entities.DeleteAction()
             Dim mySelectedShapes As List(Of D2D.Entities.Shape) = GetSelectedShape()
+            If mySelectedShapes.Count = 0 Then Exit Sub
             Dim myIndexToRemove As New List(Of Integer)
             Dim myCutPasteCollection As New D2D.Entities.CutPasteCollection()
 
@@ -168,8 +171,8 @@ Partial Public Class Designer2D
             picMain.Refresh()
 
             ' Deleting also puts the removed XML on the clipboard and raises eCut, so Delete
-            ' behaves as a cut. With nothing selected, an empty collection still replaces the
-            ' clipboard and both events still fire. If this call fails, the shapes are already
+            ' behaves as a cut. With nothing selected, the method returns before any of this
+            ' and the clipboard is left alone. If this call fails, the shapes are already
             ' gone and the action is already pushed, but neither event is raised. Clipboard access
             ' needs an STA thread.
             Clipboard.SetData(DataFormats.Serializable, myCutPasteCollection)
