@@ -218,7 +218,7 @@ Namespace Designer
 
                                 ' The id of the first clipboard item is recorded in
                                 ' mFlagFirstSelectedShape.
-                                If i = 0 Then
+                                If i = 0 AndAlso objShape IsNot Nothing Then
                                     mFlagFirstSelectedShape = objShape.Id
                                 End If
 
@@ -293,7 +293,7 @@ Namespace Designer
                 testo.AppendLine("<!DOCTYPE html>")
                 testo.AppendLine("<html>")
                 testo.AppendLine("<body>")
-                testo.AppendLine(String.Format("<svg height=""{0}"" width=""{1}"">", CInt(5 * re.Width).ToString, CInt(5 * re.Height).ToString))
+                testo.AppendLine(String.Format("<svg height=""{0}"" width=""{1}"">", CInt(5 * re.Height).ToString, CInt(5 * re.Width).ToString))
                 For Each lay As Layer In mLayers
                     ' Hidden layers are skipped and counted in ContaLayerSpenti.
                     If Not lay.Visible Then
@@ -589,6 +589,7 @@ Namespace Designer
                 NomeLayer = Replace(NomeLayer, " ", "_")
 
                 newName = GetNomeLayerDXF(NomeLayer)
+                newName = Replace(newName, " ", "_")
                 'IL NOME DEL LAYER DEVE ESSERE LUNGO AL MASSIMO 30 CARATTERI,
                 'PER CUI LA STRINGA VIENE TRONCATA
                 If newName.Length > 30 Then
