@@ -238,6 +238,7 @@ Partial Public Class Designer2D
                 Dim p1 As New PointF(DXFOxZ + DXFP_Scala * l.p1.X, DXFOyZ - DXFP_Scala * l.p1.Y)
                 Dim p2 As New PointF(DXFOxZ + DXFP_Scala * l.p2.X, DXFOyZ - DXFP_Scala * l.p2.Y)
                 grafx.Graphics.DrawLine(pen, p1, p2)
+                pen.Dispose()
                 l = Nothing
             Next
 
@@ -262,6 +263,10 @@ Partial Public Class Designer2D
                 ' axis is flipped.
                 grafx.Graphics.RotateTransform(-CType(t.Rotazione * 180.0F / Math.PI, Single))
                 grafx.Graphics.DrawString(t.Testo, Font, brush, 0, 0, format)
+                pen.Dispose()
+                brush.Dispose()
+                Font.Dispose()
+                format.Dispose()
                 t = Nothing
 
             Next
@@ -360,7 +365,7 @@ Partial Public Class Designer2D
     Public Sub SelectLastnShapes(ByVal numero As Integer)
         ' The loop stops as soon as the index drops below 0, so asking for more shapes than exist
         ' is not an error.
-        For i As Integer = mLayers.SelectedLayer.Shapes.Count - 1 To mLayers.SelectedLayer.Shapes.Count - 1 - numero Step -1
+        For i As Integer = mLayers.SelectedLayer.Shapes.Count - 1 To mLayers.SelectedLayer.Shapes.Count - numero Step -1
             If i < 0 Then Exit Sub
             mLayers.SelectedLayer.Shapes(i).Selected = True
             ' Base shapes are selected together with their parent shape.
@@ -381,6 +386,8 @@ Partial Public Class Designer2D
         ' passed in.
         Dim f As New Font(ilFont.Name, ilFont.Size, FontStyle.Regular, GraphicsUnit.Pixel)
         textMth = g.MeasureString(Testo, f)
+        f.Dispose()
+        g.Dispose()
 
         Return textMth
 
@@ -623,7 +630,7 @@ Partial Public Class Designer2D
             Return Nothing
         End If
 
-        Dim fs As New FileStream(pFile, FileMode.Open)
+        Dim fs As New FileStream(pFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim br As New BinaryReader(fs)
         ' The whole file is copied into memory so the file can be closed. The MemoryStream is left
         ' open because GDI+ needs the stream for the image's lifetime.
