@@ -128,7 +128,7 @@ Partial Public Class Designer2D
       Return mListenKeyboard
     End Get
     Set(ByVal value As Boolean)
-      mListenKeyboard = False
+      mListenKeyboard = value
     End Set
   End Property
 #End Region
