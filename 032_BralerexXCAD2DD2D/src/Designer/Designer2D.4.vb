@@ -60,7 +60,7 @@ Namespace Designer
                 mDefaultConfiguration.ScaleUnit = nmScaleUnit.mm
                 mDefaultConfiguration.ScrollFactor = 0.1
                 mDefaultConfiguration.MarginX = 20
-                mDefaultConfiguration.MarginX = 20
+                mDefaultConfiguration.MarginY = 20
 
                 mDefaultConfiguration.ShowRuleLine = True
                 mDefaultConfiguration.ZoomRatio = 1.2
