@@ -529,7 +529,7 @@ Namespace Designer
                                 End If
 
                                 ' Remembers the id of the first dropped shape.
-                                If x = 0 Then
+                                If x = 0 AndAlso newShape IsNot Nothing Then
                                     mFlagFirstSelectedShape = newShape.Id
                                 End If
 
