@@ -67,12 +67,13 @@ Namespace Designer
                     vX2 = wshape.BaseShapes.Splines(i).Points(j + 1).X
                     vY2 = wshape.BaseShapes.Splines(i).Points(j + 1).Y
 
-                    ' Distance from the mouse to the infinite line through points j and j+1: the
-                    ' absolute cross term divided by the segment length. Example: segment
-                    ' (0,0)-(10,0) with the mouse at (5,3) gives 30 / 10 = 3.
-                    vValoreTestado = Abs((vY1 - vY2) * e.X + (vX2 - vX1) * e.Y - vX2 * vY1 + vX1 * vY2)
-                    vRiferimento = Math.Sqrt(Math.Pow(vY1 - vY2, 2) + Math.Pow(vX2 - vX1, 2))
-                    vVettoreMinimi.Add(vValoreTestado / vRiferimento)
+                    ' Distance from the mouse to the segment between points j and j+1: the mouse
+                    ' is projected onto the segment and the projection is kept within its ends.
+                    ' Example: segment (0,0)-(10,0) with the mouse at (5,3) gives 3.
+                    vRiferimento = Math.Pow(vX2 - vX1, 2) + Math.Pow(vY2 - vY1, 2)
+                    vValoreTestado = 0
+                    If vRiferimento > 0 Then vValoreTestado = Math.Max(0, Math.Min(1, ((e.X - vX1) * (vX2 - vX1) + (e.Y - vY1) * (vY2 - vY1)) / vRiferimento))
+                    vVettoreMinimi.Add(Math.Sqrt(Math.Pow(e.X - (vX1 + vValoreTestado * (vX2 - vX1)), 2) + Math.Pow(e.Y - (vY1 + vValoreTestado * (vY2 - vY1)), 2)))
                 Next
 
                 For j As Integer = 0 To vVettoreMinimi.Count - 1
