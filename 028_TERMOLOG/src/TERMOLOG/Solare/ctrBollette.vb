@@ -1142,7 +1142,8 @@ Public Class ctrBollette
 
         gridBollette.BeginUpdate()
 
-        For Each ri As GridRangeInfo In rl
+        ' The lowest range goes first, so the rows of the ranges above keep their indexes.
+        For Each ri As GridRangeInfo In rl.Cast(Of GridRangeInfo)().OrderByDescending(Function(x) Math.Min(x.Top, x.Bottom))
 
             daRiga = Math.Min(ri.Top, ri.Bottom)
             aRiga = Math.Max(ri.Top, ri.Bottom)
@@ -2232,6 +2233,12 @@ Public Class ctrBollette
 
                 gridBollette(indice, E_COLONNE.Includi).CellValue() = colora
 
+                If colora Then
+                    gridBollette.RowStyles(indice).TextColor = Color.Black
+                Else
+                    gridBollette.RowStyles(indice).TextColor = Color.Gray
+                End If
+
             End If
 
         Next
@@ -2239,6 +2246,11 @@ Public Class ctrBollette
         gridBollette.EndUpdate()
 
         gridBollette.Refresh()
+
+        Registra2(False)
+
+        Grafico()
+        CalcolaCostoMedioAnnuo()
 
     End Sub
 
@@ -2769,11 +2781,13 @@ Public Class ctrBollette
 
                 Dim renderer As GridTextBoxCellRenderer
                 renderer = CType(sender.CurrentCell.Renderer, GridTextBoxCellRenderer)
-                renderer.ControlText = renderer.ControlText + TERMOLOG.Strumenti.Programma.Sep_Dec
+                ' The separator takes the place of the selected text, at the caret.
+                Dim pos As Integer = renderer.TextBox.SelectionStart
+                renderer.ControlText = renderer.ControlText.Remove(pos, renderer.TextBox.SelectionLength).Insert(pos, TERMOLOG.Strumenti.Programma.Sep_Dec)
 
-                renderer.TextBox.SelectionStart() = renderer.TextBox.TextLength
+                renderer.TextBox.SelectionStart() = pos + TERMOLOG.Strumenti.Programma.Sep_Dec.Length
 
-                renderer.TextBox.SelectionLength() = 1
+                renderer.TextBox.SelectionLength() = 0
 
             End If
 
@@ -2865,7 +2879,7 @@ Public Class ctrBollette
     End Sub
 
     Private Sub gridBollette_RowsRemoved(sender As Object, e As Syncfusion.Windows.Forms.Grid.GridRangeRemovedEventArgs) Handles gridBollette.RowsRemoved
-        If gridBollette.RowCount = 1 And e.Success Then
+        If gridBollette.RowCount = 0 And e.Success Then
             RaiseEvent GrigliaVuota(Me, New System.EventArgs)
         End If
     End Sub
