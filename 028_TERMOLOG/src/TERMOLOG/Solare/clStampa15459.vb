@@ -583,9 +583,11 @@ Namespace TERMOLOG.Solare
             Dim fileGrafico As String = Path.Combine(clGlobal.folderTemp, "CONFRONTA_15459_GRAFICI1.png")
             Dim graf As Image = Nothing
             If File.Exists(fileGrafico) Then
-                graf = Strumenti.Immagini.CaricaImmagine(fileGrafico)
-                ' The IP chart is scaled to 200, the two trend charts below to 650.
-                graf = Strumenti.Immagini.Ridimensiona(graf, 200)
+                Dim grafOrig As Image = Strumenti.Immagini.CaricaImmagine(fileGrafico)
+                ' The IP chart is scaled to 200, the two trend charts below to 650. Ridimensiona
+                ' returns a new image, so the loaded one is released.
+                graf = Strumenti.Immagini.Ridimensiona(grafOrig, 200)
+                If grafOrig IsNot Nothing Then grafOrig.Dispose()
                 ' Deleting the image after loading keeps a later call from merging a chart left
                 ' over from this one.
                 File.Delete(fileGrafico)
@@ -594,22 +596,28 @@ Namespace TERMOLOG.Solare
             fileGrafico = Path.Combine(clGlobal.folderTemp, "CONFRONTA_15459_GRAFICI2.png")
             Dim graf2 As Image = Nothing
             If File.Exists(fileGrafico) Then
-                graf2 = Strumenti.Immagini.CaricaImmagine(fileGrafico)
-                graf2 = Strumenti.Immagini.Ridimensiona(graf2, 650)
+                Dim grafOrig As Image = Strumenti.Immagini.CaricaImmagine(fileGrafico)
+                graf2 = Strumenti.Immagini.Ridimensiona(grafOrig, 650)
+                If grafOrig IsNot Nothing Then grafOrig.Dispose()
                 File.Delete(fileGrafico)
             End If
 
             fileGrafico = Path.Combine(clGlobal.folderTemp, "CONFRONTA_15459_GRAFICI3.png")
             Dim graf3 As Image = Nothing
             If File.Exists(fileGrafico) Then
-                graf3 = Strumenti.Immagini.CaricaImmagine(fileGrafico)
-                graf3 = Strumenti.Immagini.Ridimensiona(graf3, 650)
+                Dim grafOrig As Image = Strumenti.Immagini.CaricaImmagine(fileGrafico)
+                graf3 = Strumenti.Immagini.Ridimensiona(grafOrig, 650)
+                If grafOrig IsNot Nothing Then grafOrig.Dispose()
                 File.Delete(fileGrafico)
             End If
 
             ds.Tables("grafici").Rows.Add(graf, graf2, graf3)
 
             MerDoc.MailMerge.ExecuteNestedGroup(ds, CampiDaValorizzare)
+
+            If graf IsNot Nothing Then graf.Dispose()
+            If graf2 IsNot Nothing Then graf2.Dispose()
+            If graf3 IsNot Nothing Then graf3.Dispose()
 
             'END
             '-------------------
