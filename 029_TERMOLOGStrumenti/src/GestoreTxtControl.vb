@@ -452,8 +452,8 @@ Public Class GestoreTxtControl
         Dim pages_enum As PageCollection.PageEnumerator = txText.GetPages.GetEnumerator()
         pages_enum.MoveNext()
 
-        ' The loop count is fixed from the starting page count. The enumerator moves on only when
-        ' a page is kept.
+        ' The loop count is fixed from the starting page count. After a deletion the pages are
+        ' read again and the enumerator is placed on the page that now has the same number.
         Dim cou As Integer = txText.GetPages.Count
 
         For s = 0 To cou - 1
@@ -466,8 +466,13 @@ Public Class GestoreTxtControl
             ' removes the break that opened it.
             If currentPage.Length = 1 Then
                 'Delete the current page
+                Dim numeroPagina As Integer = currentPage.Number
                 txText.Select(currentPage.Start - 1, 1)
                 txText.Selection.Text = ""
+                pages_enum = txText.GetPages.GetEnumerator()
+                For p As Integer = 1 To numeroPagina
+                    pages_enum.MoveNext()
+                Next
 
             Else
                 pages_enum.MoveNext()
@@ -583,7 +588,10 @@ Public Class GestoreTxtControl
         ' Device-caps index 118 is the physical desktop height and 8 the logical height. Example:
         ' 1080 physical over 864 logical gives 1.25 at 125% scaling. The result is 1 when there is
         ' no scaling.
-        Return ((GetDeviceCaps(desktop, 118) / GetDeviceCaps(desktop, 8)))
+        Dim fattore As Single = ((GetDeviceCaps(desktop, 118) / GetDeviceCaps(desktop, 8)))
+        gg.ReleaseHdc(desktop)
+        gg.Dispose()
+        Return fattore
 
 
     End Function
