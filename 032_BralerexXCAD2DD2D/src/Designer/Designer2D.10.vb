@@ -510,12 +510,10 @@ Namespace Designer
                                         mTempTransformation.DeltaY = 0
                                         mTempTransformation.DeltaX = -CInt(TraslaSoloInR_Raggio)
                                     Else
-                                        ' Atan only returns angles between -pi/2 and pi/2, so Cos
-                                        ' is always positive and DeltaX always ends up negative.
-                                        ' Example with radius 10: a drag of (3, 4) gives DeltaX -6
-                                        ' and DeltaY -8, and a drag of (-3, 4) gives DeltaX -6 and
-                                        ' DeltaY +8.
-                                        Dim _angoloRad As Single = Math.Atan(mTempTransformation.DeltaY / mTempTransformation.DeltaX)
+                                        ' Atan2 keeps the quadrant. Example with radius 10: a drag
+                                        ' of (3, 4) gives DeltaX -6 and DeltaY -8, and a drag of
+                                        ' (-3, 4) gives DeltaX +6 and DeltaY -8.
+                                        Dim _angoloRad As Single = Math.Atan2(mTempTransformation.DeltaY, mTempTransformation.DeltaX)
                                         mTempTransformation.DeltaX = -CInt(TraslaSoloInR_Raggio) * Math.Cos(_angoloRad)
                                         mTempTransformation.DeltaY = -CInt(TraslaSoloInR_Raggio) * Math.Sin(_angoloRad)
 

@@ -37,7 +37,7 @@ Partial Public Class Designer2D
 			If pVisualizzaCompass Then
 				If Not pRegioneCompass Is Nothing Then
 					If pRegioneCompass.IsVisible(e.X, e.Y) Then
-						.Cursor = Cursors.Hand
+						.picMain.Cursor = Cursors.Hand
 						Exit Sub
 					End If
 				End If
@@ -46,7 +46,7 @@ Partial Public Class Designer2D
 				' This is the 160 x 70 pixel area in the bottom-right corner of the picture box.
 				If e.X > (.picMain.Width - 160) AndAlso _
 				e.Y > (.picMain.Height - 70) Then
-					.Cursor = Cursors.Hand
+					.picMain.Cursor = Cursors.Hand
 					Exit Sub
 				End If
 			End If
@@ -218,16 +218,14 @@ Partial Public Class Designer2D
 							End If
 							' The radius lock keeps the drag direction but forces the length to
 							' CInt(TraslaSoloInR_Raggio); the radius is rounded before scaling, so
-							' 10.6 acts as 11. With radius 10 and a delta of (3, 4), Atan gives
-							' 0.927 rad and the result is (6, 8). Atan returns values in (-pi/2,
-							' pi/2), so Cos is positive and the resulting DeltaX is never
-							' negative: a delta of (-3, -4) also gives (6, 8).
+							' 10.6 acts as 11. With radius 10 and a delta of (3, 4), Atan2 gives
+							' 0.927 rad and the result is (6, 8). Atan2 keeps the quadrant, so
+							' a delta of (-3, -4) gives (-6, -8).
 							If TraslaSoloInR Then
 								mTempTransformation.DeltaX = rbHorizontal.GetRealDimension(e.Location.X - mTempTransformation.StartPoint.X)
 								mTempTransformation.DeltaY = rbVertical.GetRealDimension(e.Location.Y - mTempTransformation.StartPoint.Y)
-								' A near-zero axis is handled before Atan so the division by
-								' DeltaX never sees zero. In that case the whole radius goes,
-								' positive, onto the other axis.
+								' A near-zero axis is handled before Atan2. In that case the
+								' whole radius goes, positive, onto the other axis.
 								If Math.Abs(mTempTransformation.DeltaX) < 0.001 Then
 									'--INIZIO MODIFICA IL 06/11/2003 PER MATERASSI
 									'*** cambio il segno del DeltaY da + TraslaSoloInR_Raggio a - TraslaSoloInR_Raggio
@@ -242,7 +240,7 @@ Partial Public Class Designer2D
 										mTempTransformation.DeltaX = CInt(TraslaSoloInR_Raggio)
 										'--INIZIO MODIFICA IL 06/11/2003 PER MATERASSI
 									Else
-										Dim lAngle As Single = Atan(mTempTransformation.DeltaY / mTempTransformation.DeltaX)
+										Dim lAngle As Single = Atan2(mTempTransformation.DeltaY, mTempTransformation.DeltaX)
 										'--INIZIO MODIFICA IL 06/11/2003 PER MATERASSI
 										'*** cambio il segno del DeltaY da + TraslaSoloInR_Raggio a - TraslaSoloInR_Raggio
 										mTempTransformation.DeltaX = CInt(TraslaSoloInR_Raggio) * Cos(lAngle)
@@ -495,8 +493,8 @@ Partial Public Class Designer2D
 							Dim yOriginal As Single = mSelectionShape.StretchEstPoint.Y
 							Dim xNew As Single = rbHorizontal.GetRealDimension(e.X - rbHorizontal.StartPoint)
 							Dim yNew As Single = rbVertical.GetRealDimension(e.Y - rbVertical.StartPoint)
-							Dim xfix As Single = xNew
-							Dim yfix As Single = yNew
+							Dim xfix As Single = mSelectionShape.FixCenterPoint.X
+							Dim yfix As Single = mSelectionShape.FixCenterPoint.Y
 
 							Dim mScal As New IsometricScaling(xOriginal, yOriginal, xNew, yNew, xfix, yfix, _
 							mStatus, mSelectionShape.GetIsometricTempShape)
@@ -566,7 +564,7 @@ Partial Public Class Designer2D
 					' points.
 					Dim mArgsMouseMove As New D2DMouseEventArgs(e, _
 					rbHorizontal.GetRealDimension(e.X - rbHorizontal.StartPoint), _
-					rbHorizontal.GetRealDimension(e.Y - rbVertical.StartPoint))
+					rbVertical.GetRealDimension(e.Y - rbVertical.StartPoint))
 					RaiseEvent eMouseMove(sender, mArgsMouseMove)
 				Case nmDesignerMode.Zoom
 					' The end of the zoom rectangle follows the pointer only while the left button
@@ -584,7 +582,7 @@ Partial Public Class Designer2D
 				Case nmDesignerMode.StoringClick
 					Dim mArgsMouseMove As New D2DMouseEventArgs(e, _
 					rbHorizontal.GetRealDimension(e.X - rbHorizontal.StartPoint), _
-					rbHorizontal.GetRealDimension(e.Y - rbVertical.StartPoint))
+					rbVertical.GetRealDimension(e.Y - rbVertical.StartPoint))
 					' The bound is recalculated first so the ellipse centre is current before it
 					' is read.
 					If l_AttivaSnapSuStoreClick Then
