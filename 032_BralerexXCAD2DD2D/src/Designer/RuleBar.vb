@@ -167,7 +167,7 @@ Partial Public Class RuleBar
 
             ' A pen outline covers Width+1 pixels, so shrinking by 2 keeps the right and bottom
             ' edges inside the client area.
-            e.Graphics.DrawRectangle(New Pen(Color.Silver), New Rectangle(0, 0, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 2))
+            e.Graphics.DrawRectangle(Pens.Silver, New Rectangle(0, 0, Me.ClientRectangle.Width - 2, Me.ClientRectangle.Height - 2))
 
             Select Case mScrollBarType
                 Case ScrollBars.Horizontal
@@ -194,10 +194,12 @@ Partial Public Class RuleBar
                             ' StartPoint 0 and RuleStep 3 it gives 10; that is multiplied by
                             ' ScaleFactor, divided by the integer value of ScaleUnit, and shown
                             ' rounded to one decimal.
-                            Dim l_Value As Single = (i - mStartPoint) \ mRuleStep * mScaleFactor / CInt(mScaleUnit)
+                            Dim l_Value As Single = ((i - mStartPoint) \ mRuleStep) * mScaleFactor / CInt(mScaleUnit)
                             Dim g As Font = New Font(FontFamily.GenericSansSerif, 8, FontStyle.Regular, GraphicsUnit.Pixel)
 
                             e.Graphics.DrawString(Math.Round(l_Value, 1).ToString, g, Brushes.Black, i + 1, 6, sf)
+                            g.Dispose()
+                            sf.Dispose()
                         End If
                         If j <> 0 Then
                             e.Graphics.DrawLine(Pens.Gray, i, 0, i, j)
@@ -205,8 +207,9 @@ Partial Public Class RuleBar
                     Next
 
                     If mShowRuleLine Then
-                        Dim l_Pen As Pen = New Pen(Color.Gray)
-                        e.Graphics.DrawLine(l_Pen, mRuleLinePoint, 0, mRuleLinePoint, RuleBar.K_Width)
+                        Using l_Pen As Pen = New Pen(mCrossHairColor)
+                            e.Graphics.DrawLine(l_Pen, mRuleLinePoint, 0, mRuleLinePoint, RuleBar.K_Width)
+                        End Using
                     End If
 
                 Case ScrollBars.Vertical
@@ -223,13 +226,15 @@ Partial Public Class RuleBar
                         End If
                         If ((i - mStartPoint) Mod (mRuleStep * 10)) = 0 Then
                             j = 6
-                            Dim l_Value As Single = (i - mStartPoint) \ mRuleStep * mScaleFactor / CInt(mScaleUnit)
+                            Dim l_Value As Single = ((i - mStartPoint) \ mRuleStep) * mScaleFactor / CInt(mScaleUnit)
                             Dim g As Font = New Font(FontFamily.GenericSansSerif, 8, FontStyle.Regular, GraphicsUnit.Pixel)
                             Dim sf As StringFormat = New StringFormat
                             ' Vertical text lets labels fit in the narrow strip.
                             sf.FormatFlags = StringFormatFlags.DirectionVertical
                             sf.Alignment = StringAlignment.Center
                             e.Graphics.DrawString(Math.Round(l_Value, 1).ToString, g, Brushes.Black, 2, i + 1, sf)
+                            g.Dispose()
+                            sf.Dispose()
                         End If
 
                         If j <> 0 Then
@@ -240,8 +245,9 @@ Partial Public Class RuleBar
                     Next
 
                     If mShowRuleLine Then
-                        Dim l_Pen As Pen = New Pen(Color.Gray)
-                        e.Graphics.DrawLine(l_Pen, 0, mRuleLinePoint, RuleBar.K_Width, mRuleLinePoint)
+                        Using l_Pen As Pen = New Pen(mCrossHairColor)
+                            e.Graphics.DrawLine(l_Pen, 0, mRuleLinePoint, RuleBar.K_Width, mRuleLinePoint)
+                        End Using
 
                     End If
 
