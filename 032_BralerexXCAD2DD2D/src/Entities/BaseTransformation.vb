@@ -108,9 +108,12 @@ Namespace Entities
 		End Sub
 
 		Public Function Clone() As Object Implements System.ICloneable.Clone
-			' Always builds a BaseTransformation from the vector, start point and action type. The
+			' Copies the instance with its actual type, vector, start point and action type. The
 			' copy gets its own matrix and buffer.
-			Return New BaseTransformation(mVettore, mStartPoint, mActionType)
+			Dim lCopy As BaseTransformation = CType(Me.MemberwiseClone(), BaseTransformation)
+			lCopy.mCalculateMatrix = New Matrix
+			lCopy.mTempPoint = New PointF(0) {New PointF}
+			Return lCopy
 		End Function
 
 		Public Overridable Sub Apply(ByRef piPoint As Entities.D2DPoint)
