@@ -45,7 +45,11 @@ Namespace Entities
             On Error Resume Next
             ' A zero or negative width falls back to the compass image width. h has no such
             ' fallback.
-            If s <= 0 Then s = CompassImage.Size.Width
+            If s <= 0 Then
+                Dim img As Bitmap = CompassImage
+                s = img.Size.Width
+                img.Dispose()
+            End If
             g.TranslateTransform(ox, oy)
             Dim p As New Pen(Color.Gray, 1)
             p.DashStyle = DashStyle.DashDot

@@ -18,6 +18,7 @@ Namespace Entities
             g.DrawLine(Pens.Red, 0, 0, 0, -h / 2)
             g.DrawString("N", SystemFonts.DefaultFont, Brushes.Red, -4, -h / 2 - 14)
             g.Restore(state)
+            img.Dispose()
         End Sub
     End Class
 End Namespace
