@@ -236,7 +236,7 @@ Public Class Common
             ' Both angles are below 360 after CorrectAngle, so their difference lies between -360
             ' and 360 and a single wrap is enough.
             cmpCompensateAngle = Common.CorrectAngle(cmpFinalAngle - piReferAngle)
-            cmpResult = cmpIpotenusa * Math.Cos(cmpCompensateAngle)
+            cmpResult = cmpIpotenusa * Math.Cos(Common.GradiToRadianti(cmpCompensateAngle))
 
             Return cmpResult
         Catch ex As Exception
