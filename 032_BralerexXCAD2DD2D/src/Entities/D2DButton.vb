@@ -228,6 +228,7 @@ Friend Class D2DButton
             Dim R As New Rectangle(piRectX, piRECTY, mWidth, mHeight)
             ' The region is replaced on every visible paint, so hits follow the last drawn
             ' position.
+            If Not mRegion Is Nothing Then mRegion.Dispose()
             mRegion = New Region(R)
             e.Graphics.DrawImage(mDisplayIcon, R)
             e.Graphics.DrawRectangle(mPattern.NormalPen, R)
