@@ -164,7 +164,7 @@ Public Class D2DEllipse
             mSud = New D2DPoint(piX, piY + piHeight / 2, piPattern)
             mEst = New D2DPoint(piX + piWidth / 2, piY, piPattern)
             mOvest = New D2DPoint(piX - piWidth / 2, piY, piPattern)
-            mCenter = New D2DPoint(piX + piWidth / 2, piY + piHeight / 2, piPattern)
+            mCenter = New D2DPoint(piX, piY, piPattern)
 
             ' calcolo lo step con cui incrementare l'angolazione del punto da generare
             Dim piDeltaAngle As Integer
@@ -175,7 +175,7 @@ Public Class D2DEllipse
             If piNumDrawingPoint < 8 Then
                 piDeltaAngle = 45
             Else
-                piDeltaAngle = 360 \ piNumDrawingPoint
+                piDeltaAngle = Max(1, 360 \ piNumDrawingPoint)
             End If
 
             ' inizializzo l'angolazione corrente
