@@ -204,7 +204,6 @@ Namespace Entities
         lpY1 = d.Invoke(Me.mLeftPoint.Y) + e.Y
         lpX2 = d.Invoke(Me.mRightPoint.X) + e.X
         lpY2 = d.Invoke(Me.mRightPoint.Y) + e.Y
-        gp = New Drawing2D.GraphicsPath
         ' NaN or a screen coordinate above 100000 leaves before mRegion and the bounds are
         ' rebuilt, so hit tests keep using the region from the last successful paint.
         If Single.IsNaN(lpX1) OrElse lpX1 > 100000 Then
@@ -248,7 +247,10 @@ Namespace Entities
         End If
         ' A segment whose two screen points coincide draws nothing and leaves mRegion and the
         ' bounds as they were.
-        If lpX1 = lpX2 And lpY1 = lpY2 Then Exit Sub
+        If lpX1 = lpX2 And lpY1 = lpY2 Then
+            lpPen.Dispose()
+            Exit Sub
+        End If
         ' With a non-zero Altezza, strokes offset by half Altezza along the perpendicular replace
         ' the single centre line.
         If pAltezza = 0 Then
@@ -256,9 +258,9 @@ Namespace Entities
         Else
             If Not lpDist = 0 Then
                 e.Graphics.DrawLine(lpPen, lpX1 + dy * Me.Altezza / 2, lpY1 - dx * Me.Altezza / 2, lpX2 + dy * Me.Altezza / 2, lpY2 - dx * Me.Altezza / 2)
-                e.Graphics.DrawLine(lpPen, lpX1 + dy * Me.Altezza / 2, lpY1 + dx * Me.Altezza / 2, lpX2 + dy * Me.Altezza / 2, lpY2 + dx * Me.Altezza / 2)
-                e.Graphics.DrawLine(lpPen, lpX1 + dy * Me.Altezza / 2, lpY1 - dx * Me.Altezza / 2, lpX2 + dy * Me.Altezza / 2, lpY2 + dx * Me.Altezza / 2)
-                e.Graphics.DrawLine(lpPen, lpX1 + dy * Me.Altezza / 2, lpY1 + dx * Me.Altezza / 2, lpX2 + dy * Me.Altezza / 2, lpY2 + dx * Me.Altezza / 2)
+                e.Graphics.DrawLine(lpPen, lpX1 - dy * Me.Altezza / 2, lpY1 + dx * Me.Altezza / 2, lpX2 - dy * Me.Altezza / 2, lpY2 + dx * Me.Altezza / 2)
+                e.Graphics.DrawLine(lpPen, lpX1 + dy * Me.Altezza / 2, lpY1 - dx * Me.Altezza / 2, lpX1 - dy * Me.Altezza / 2, lpY1 + dx * Me.Altezza / 2)
+                e.Graphics.DrawLine(lpPen, lpX2 + dy * Me.Altezza / 2, lpY2 - dx * Me.Altezza / 2, lpX2 - dy * Me.Altezza / 2, lpY2 + dx * Me.Altezza / 2)
             End If
         End If
 
@@ -272,6 +274,7 @@ Namespace Entities
         If Me.mPenWidth > 5 Then
             mPenWidth = 10
         End If
+        gp = New Drawing2D.GraphicsPath
         If Not lpDist = 0 Then
             ' The hit region is a rectangle around the segment, PenWidth to each side along the
             ' perpendicular (dy, -dx). A horizontal line (0,0)-(10,0) with width 2 gives corners
@@ -281,7 +284,9 @@ Namespace Entities
             gp.AddLine(lpX2 + dy * Me.mPenWidth, lpY2 - dx * Me.mPenWidth, lpX1 + dy * Me.mPenWidth, lpY1 - dx * Me.mPenWidth)
             gp.AddLine(lpX1 - dy * Me.mPenWidth, lpY1 + dx * Me.mPenWidth, lpX1 + dy * Me.mPenWidth, lpY1 - dx * Me.mPenWidth)
         End If
+        If Not Me.mRegion Is Nothing Then Me.mRegion.Dispose()
         Me.mRegion = New Drawing.Region(gp)
+        gp.Dispose()
 
         'Set Bounds
         D2DBounds.SetBound(Me.mBounds, Me.mRegion, e.Graphics)
@@ -318,8 +323,10 @@ Namespace Entities
     ''' Cloning
     Public Overloads Overrides Function Clone() As Object
         Try
-            ' Going through the constructor resets PenWidth to 2 in the clone.
+            ' The constructor sets PenWidth to 2, so PenWidth and Altezza are copied afterwards.
             Dim lpLine As New D2DLine(CType(Me.LeftPoint.Clone, D2DPoint), CType(Me.RightPoint.Clone, D2DPoint), CType(Me.mPattern.Clone, DesignPattern))
+            lpLine.PenWidth = Me.mPenWidth
+            lpLine.Altezza = Me.pAltezza
             lpLine.Bounds = CType(Me.mBounds.Clone, D2DBounds)
             ' The suffix keeps the clone's Id distinct from the source; RenewId replaces it with a
             ' GUID.
@@ -405,6 +412,7 @@ Namespace Entities
         lpDY = -SurroundingRectangle.Y + SurroundingCenteredRectangle.Y
         lpMatrix.Translate(lpDX, lpDY)
         lpPath.Transform(lpMatrix)
+        lpMatrix.Dispose()
         Dim lpPen As Pen
         ' The pattern's pen is used as it is, not cloned, so it must not be disposed here.
         If Not Me.mPattern.PrintOnPaperPen Is Nothing Then
@@ -413,6 +421,7 @@ Namespace Entities
             lpPen = Me.mPattern.NormalPen
         End If
         e.Graphics.DrawPath(lpPen, lpPath)
+        lpPath.Dispose()
     End Sub
 
     Friend Overrides Function GetRealPoints(ByVal ScaleFactor As Single) As System.Drawing.PointF()
