@@ -191,7 +191,6 @@ Namespace Entities
                 Dim lnAppY As Single
                 ' VB array bounds are inclusive, so this array holds one element per point.
                 Dim lapuPoints(lnPuntiNr) As PointF
-                Dim lGraphicsPath As New GraphicsPath
                 Dim lBoundX As Boolean = True
                 Dim lBoundY As Boolean = True
                 Dim lBoundW As Boolean = True
@@ -229,6 +228,7 @@ Namespace Entities
 
                 'Se anche solamente UNA coordinata è FUORI dai limiti del clipping esce
                 If lBoundX Or lBoundY Or lBoundW Or lBoundH Then Exit Sub
+                Dim lGraphicsPath As New GraphicsPath
 
                 ' A closed polyline with only two points falls through to the open branch and is
                 ' drawn as a plain line.
@@ -310,8 +310,10 @@ Namespace Entities
                     ' The whole line is first drawn over in the normal pen. Only the chosen
                     ' segment then keeps the selected colour.
                     If Me.mEvidenziaSoloUnSegmento And Me.Selected Then
+                        lpenEvidenzia.Dispose()
                         lpenEvidenzia = DirectCast(Me.Pattern.NormalPen.Clone, System.Drawing.Pen)
                         e.Graphics.DrawLines(lpenEvidenzia, lapuPoints)
+                        lpenEvidenzia.Dispose()
                         lpenEvidenzia = DirectCast(Me.Pattern.SelectedPen.Clone, System.Drawing.Pen)
                         e.Graphics.DrawLine(lpenEvidenzia, lapuPoints(mNumSegmentoDaEvidenziare).X, lapuPoints(mNumSegmentoDaEvidenziare).Y, lapuPoints(mNumSegmentoDaEvidenziare + 1).X, lapuPoints(mNumSegmentoDaEvidenziare + 1).Y)
                     End If
@@ -337,7 +339,7 @@ Namespace Entities
                                 End If
                             Next
                         Else
-                            For lnI As Integer = 0 To mColorCollection.Count - 2 Step 1
+                            For lnI As Integer = 0 To mColorCollection.Count - 1 Step 1
                                 Dim lnIdx As Integer = mColorCollection.Item(lnI).IndexPoint
                                 If lnIdx = Points.Count - 1 Then
                                     e.Graphics.DrawLine(Me.mColorCollection.Item(lnI).NormalPen, lapuPoints(lnIdx), lapuPoints(0))
@@ -370,6 +372,7 @@ Namespace Entities
                     If lSuperficie > 0 Then
                         lGraphicsPath.Widen(lpenEvidenzia)
                     End If
+                    lpenEvidenzia.Dispose()
                 End If
 
                 'Disegna i punti con le modalità
@@ -415,13 +418,16 @@ Namespace Entities
 
                 'Se dopo tutto il disegno non ci sono stati errori ricalcola la regione
                 Err.Clear()
+                Dim lOldRegion As Region = mRegion
                 mRegion = New Region(lGraphicsPath)
                 If Err.Number = 0 Then
+                    If lOldRegion IsNot Nothing Then lOldRegion.Dispose()
                     D2DBounds.SetBound(Me.mBounds, Me.mRegion, e.Graphics)
 
                     'aggiorna i realBounds
                     D2DBounds.SetRealBound(Me.mRealBounds, mPoints.ToArray)
                 End If
+                lGraphicsPath.Dispose()
 
             End If
         End Sub
@@ -490,6 +496,7 @@ Namespace Entities
             End If
 
             e.Graphics.DrawPath(lPen, lGraphicsPath)
+            lGraphicsPath.Dispose()
 
             'Evidenzia eventuali punti colorati o privi di linea
             If mColorCollection.Count > 0 Then
@@ -504,15 +511,20 @@ Namespace Entities
                         laPen = lpp.NormalPen
                     End If
                     ' lapuPoints is untransformed, so each coloured segment gets the same
-                    ' translation on its own. There is no wrap to point 0 here, so IndexPoint must
-                    ' be below the last point index.
-                    lgp.AddLine(lapuPoints(lIdx), lapuPoints(lIdx + 1))
+                    ' translation on its own. As in Paint, an IndexPoint on the last point names
+                    ' the segment back to point 0.
+                    If lIdx = lnPuntiNr Then
+                        lgp.AddLine(lapuPoints(lIdx), lapuPoints(0))
+                    Else
+                        lgp.AddLine(lapuPoints(lIdx), lapuPoints(lIdx + 1))
+                    End If
                     lgp.Transform(lTranslationMatrix)
                     e.Graphics.DrawPath(laPen, lgp)
                     lgp.Dispose()
 
                 Next
             End If
+            lTranslationMatrix.Dispose()
 
         End Sub
 
@@ -533,6 +545,7 @@ Namespace Entities
                 Dim lapuPolyline As New D2DPolyLine(lapuPoints, DirectCast(Me.mPattern.Clone, DesignPattern))
                 lapuPolyline.Bounds = DirectCast(Me.mBounds.Clone, D2DBounds)
                 lapuPolyline.Closed = Me.mClosed
+                lapuPolyline.PenWidth = Me.mPenWidth
                 lapuPolyline.Editable = Me.Editable
                 ' The copy gets a different Id, made by adding "_CLONED" to the source Id.
                 lapuPolyline.Id = Me.mId & "_CLONED"
