@@ -128,17 +128,17 @@ Namespace Entities
         End Sub
 
         Public Sub New(ByVal piX As Single, ByVal piY As Single, ByVal piWidth As Single, ByVal piHeight As Single, ByVal piPattern As DesignPattern)
-            ' Vertices run from (piX, piY) to (piX + piWidth, piY + piHeight), while the control
-            ' points surround (piX, piY) as a centre. For example, 0, 0, 10, 4 gives vertices
-            ' (0,0), (10,0), (10,4), (0,4) and Nord at (0,-2), Est at (5,0).
+            ' Vertices run from (piX, piY) to (piX + piWidth, piY + piHeight), and the control
+            ' points sit at the side midpoints. For example, 0, 0, 10, 4 gives vertices
+            ' (0,0), (10,0), (10,4), (0,4) and Nord at (5,0), Est at (10,2).
             Try
                 Me.mClosed = True
                 'Imposta i valori all'interno dei deltaPoint
                 'Congiunge graficamente anche i singoli punti in modo che il rettangolo appaia come un rettangolo nel disegno
-                Me.mNord = New D2DPoint(piX, piY - piHeight / 2, piPattern)
-                Me.mSud = New D2DPoint(piX, piY + piHeight / 2, piPattern)
-                Me.mEst = New D2DPoint(piX + piWidth / 2, piY, piPattern)
-                Me.mOvest = New D2DPoint(piX - piWidth / 2, piY, piPattern)
+                Me.mNord = New D2DPoint(piX + piWidth / 2, piY, piPattern)
+                Me.mSud = New D2DPoint(piX + piWidth / 2, piY + piHeight, piPattern)
+                Me.mEst = New D2DPoint(piX + piWidth, piY + piHeight / 2, piPattern)
+                Me.mOvest = New D2DPoint(piX, piY + piHeight / 2, piPattern)
 
                 ' This constructor implicitly runs the protected parameterless base constructor,
                 ' so the list is created here and w and h are not computed.
@@ -180,9 +180,9 @@ Namespace Entities
                 Me.mPoints = New List(Of D2DPoint)
                 Me.mPoints.Clear()
 
-                ' Steps of pi/6 over 36 iterations sweep 1080 degrees. Each of the 12 positions,
-                ' 30 degrees apart, is therefore added three times.
-                Dim lStepRad As Single = CSng(Math.PI / 6)
+                ' Steps of pi/18 over 36 iterations sweep 360 degrees. Each of the 36 positions,
+                ' 10 degrees apart, is added once.
+                Dim lStepRad As Single = CSng(Math.PI / 18)
                 For lnI As Integer = 1 To 36 Step 1
                     Me.mPoints.Add(New D2DPoint(CSng(piX + pRaggio * Math.Cos(lRad)), CSng(piY + pRaggio * Math.Sin(lRad)), piPattern))
                     lRad += lStepRad
@@ -210,10 +210,10 @@ Namespace Entities
             Try
                 Me.mClosed = True
                 'Imposta i valori all'interno dei deltaPoint
-                Me.mNord = New D2DPoint(piX, piY - piHeight / 2, piPattern)
-                Me.mSud = New D2DPoint(piX, piY + piHeight / 2, piPattern)
-                Me.mEst = New D2DPoint(piX + piWidth / 2, piY, piPattern)
-                Me.mOvest = New D2DPoint(piX - piWidth / 2, piY, piPattern)
+                Me.mNord = New D2DPoint(piX + piWidth / 2, piY, piPattern)
+                Me.mSud = New D2DPoint(piX + piWidth / 2, piY + piHeight, piPattern)
+                Me.mEst = New D2DPoint(piX + piWidth, piY + piHeight / 2, piPattern)
+                Me.mOvest = New D2DPoint(piX, piY + piHeight / 2, piPattern)
 
                 Me.mPoints = New List(Of D2DPoint)
                 Me.mPoints.Clear()
@@ -358,7 +358,7 @@ Namespace Entities
 
             ' Unlike the constructors, (ox, oy) is the centre here. For example, 0, 0, 10, 4 gives
             ' (-5,2), (5,2), (5,-2), (-5,-2). Points 0 and 2 stay opposite corners for the image
-            ' fit, and the control points are not moved.
+            ' fit, and the control points move to the side midpoints.
             mPoints.Item(0).X = ox - w / 2
             mPoints.Item(0).Y = oy + h / 2
 
@@ -370,6 +370,15 @@ Namespace Entities
 
             mPoints.Item(3).X = ox - w / 2
             mPoints.Item(3).Y = oy - h / 2
+
+            Me.mNord.X = ox
+            Me.mNord.Y = oy - h / 2
+            Me.mSud.X = ox
+            Me.mSud.Y = oy + h / 2
+            Me.mEst.X = ox + w / 2
+            Me.mEst.Y = oy
+            Me.mOvest.X = ox - w / 2
+            Me.mOvest.Y = oy
 
         End Sub
     End Class
