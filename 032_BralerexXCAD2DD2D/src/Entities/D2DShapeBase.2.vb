@@ -57,10 +57,10 @@ Namespace Entities
             Try
                 llRet = False
                 For Each llLayer In Me
-                    ' This uses the = operator, not the ToUpper comparison in GetLayerIndex that
+                    ' Case is ignored, as in the ToUpper comparison in GetLayerIndex that
                     ' LayerAdd and LayerRename rely on. The loop keeps running through every layer
                     ' after a match.
-                    If llLayer.Name = piName Then
+                    If String.Compare(llLayer.Name, piName, True) = 0 Then
                         llRet = True
                     End If
                 Next
@@ -145,10 +145,10 @@ Namespace Entities
                 If llInd = -1 Then
                     Throw New LayerDoesNotExistsException
                 End If
-                ' The check ignores case and also matches the layer being renamed, so renaming
-                ' "Wall" to "WALL" throws LayerAlreadyExistsException.
+                ' The check ignores case; a match on the layer being renamed itself is allowed, so
+                ' "Wall" can be renamed to "WALL".
                 llIndNEw = GetLayerIndex(piNewName)
-                If llIndNEw <> -1 Then
+                If llIndNEw <> -1 AndAlso llIndNEw <> llInd Then
                     Throw New LayerAlreadyExistsException
                 End If
                 Me.Item(llInd).Name = piNewName
@@ -354,11 +354,11 @@ Namespace Entities
 
                 If Me.Count > 1 Then
                     If llInd < Me.Count - 1 Then
-                        Dim llSwap As New Swapper(Of Layer)
-                        ' This swaps the two layers rather than shifting them. With A, B, C, D,
-                        ' FirstItem("B") gives A, D, C, B, so the former last layer takes B's old
-                        ' place.
-                        llSwap.Swap(Me.Item(llInd), Me.Item(Me.Count - 1))
+                        ' The layer is shifted to the end and the others keep their order. With
+                        ' A, B, C, D, FirstItem("B") gives A, C, D, B.
+                        Dim llLayer As Layer = Me.Item(llInd)
+                        Me.RemoveAt(llInd)
+                        Me.Add(llLayer)
                     End If
                 End If
 
@@ -382,10 +382,11 @@ Namespace Entities
 
                 If Me.Count > 1 Then
                     If llInd > 0 Then
-                        Dim llSwap As New Swapper(Of Layer)
-                        ' This is also a swap, not a shift. With A, B, C, D, LastItem("C") gives
-                        ' C, B, A, D.
-                        llSwap.Swap(Me.Item(llInd), Me.Item(0))
+                        ' This is also a shift. With A, B, C, D, LastItem("C") gives
+                        ' C, A, B, D.
+                        Dim llLayer As Layer = Me.Item(llInd)
+                        Me.RemoveAt(llInd)
+                        Me.Insert(0, llLayer)
                     End If
                 End If
 
@@ -733,17 +734,18 @@ Namespace Entities
         Public Function Clone() As Object Implements System.ICloneable.Clone
             Dim llDesign As DesignPattern
             Try
-                ' Builds the clone with the six-argument constructor, so the clone has no
-                ' print-on-paper pen or filler; both stay Nothing and Serialize writes them as the
-                ' black defaults. If any of the other six members is Nothing, this throws and the
-                ' caller sees a plain Exception.
+                ' Builds the clone with the eight-argument constructor; a print-on-paper pen or
+                ' filler that is Nothing stays Nothing in the clone. If any of the other six
+                ' members is Nothing, this throws and the caller sees a plain Exception.
                 llDesign = New DesignPattern( _
                     mNormalPen.Clone, _
                     mSelectedPen.Clone, _
                     mGhostPen.Clone, _
+                    If(mPrintOnPaperPen Is Nothing, Nothing, CType(mPrintOnPaperPen.Clone, Pen)), _
                     NormalFiller.Clone, _
                     SelectedFiller.Clone, _
-                    mGhostFiller.Clone)
+                    mGhostFiller.Clone, _
+                    If(mPrintOnPaperFiller Is Nothing, Nothing, CType(mPrintOnPaperFiller.Clone, Brush)))
 
                 Return llDesign
             Catch ex As Exception
