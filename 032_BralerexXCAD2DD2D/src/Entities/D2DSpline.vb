@@ -168,6 +168,7 @@ Namespace Entities
                     ' pen with mPenWidth 6 gives a 6 px wide band.
                     If loPen.Width < mPenWidth Then loPen.Width = mPenWidth
                     loPath.Widen(loPen)
+                    loPen.Dispose()
 
 
                 End If
@@ -181,7 +182,9 @@ Namespace Entities
 
                 ' For a closed spline the region is the filled area; for an open one it is the
                 ' widened outline.
+                If Not mRegion Is Nothing Then mRegion.Dispose()
                 mRegion = New Region(loPath)
+                loPath.Dispose()
                 D2DBounds.SetBound(mBounds, mRegion, e.Graphics)
                 D2DBounds.SetRealBound(mRealBounds, mPoints.ToArray)
 
@@ -226,6 +229,7 @@ Namespace Entities
 
             matrix.Translate(lDeltaX, lDeltaY)
             loPath.Transform(matrix)
+            matrix.Dispose()
 
             Dim lPen2Use As System.Drawing.Pen
             Dim lBrush2Use As System.Drawing.Brush
@@ -248,7 +252,7 @@ Namespace Entities
             Else
                 e.Graphics.DrawPath(lPen2Use, loPath)
             End If
-            e.Graphics.DrawPath(lPen2Use, loPath)
+            loPath.Dispose()
         End Sub
 
 
