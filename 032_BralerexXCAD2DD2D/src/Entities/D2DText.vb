@@ -337,9 +337,11 @@ Public Class D2DText
         'Le successive operazioni saranno solo per definire
         'la boundaries dell'oggetto
         If Bordo Then
-            ' The border sits 3 pixels outside the measured box on each side; an 80 by 20 box
-            ' becomes 86 by 26 starting at (-3, -3).
-            Dim lpR As New Rectangle(0, 0, CInt(el.Width), CInt(el.Height))
+            ' The border sits 3 pixels outside the measured box on each side; a near-aligned 80 by
+            ' 20 box becomes 86 by 26 starting at (-3, -3).
+            Dim lpR As New Rectangle(AlignOffset(TextFormat.Alignment, CInt(el.Width)), _
+                                     AlignOffset(TextFormat.LineAlignment, CInt(el.Height)), _
+                                     CInt(el.Width), CInt(el.Height))
             lpR.Inflate(3, 3)
             e.Graphics.DrawRectangle(mPattern.NormalPen, lpR)
         End If
@@ -376,7 +378,11 @@ Public Class D2DText
         End Select
         myGraphicsPath.Transform(lpTM)
         ' The region is rebuilt on every paint, in drawing pixels including the e offset.
+        Dim lpOldRegion As Region = mRegion
         mRegion = New Region(myGraphicsPath)
+        If lpOldRegion IsNot Nothing Then lpOldRegion.Dispose()
+        myGraphicsPath.Dispose()
+        lpTM.Dispose()
         D2DBounds.SetBound(mBounds, mRegion, e.Graphics)
         ' Real bounds come from the two axis points, not from the text outline.
         D2DBounds.SetRealBound(mRealBounds, New D2DPoint() {mRotatePointA, mRotatePointB})
@@ -384,6 +390,17 @@ Public Class D2DText
         e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.None
         e.Graphics.PixelOffsetMode = PixelOffsetMode.None
     End Sub
+
+    Private Function AlignOffset(ByVal piAlign As StringAlignment, ByVal piSize As Integer) As Integer
+        Select Case piAlign
+            Case StringAlignment.Center
+                Return -(piSize \ 2)
+            Case StringAlignment.Far
+                Return -piSize
+            Case Else
+                Return 0
+        End Select
+    End Function
 
     ''' <summary>
     ''' Drawn with the selected filler at the same anchor and rotation as normal text.
@@ -432,11 +449,23 @@ Public Class D2DText
                     lpTM.Translate(-rct2.Width, 0)
             End Select
 
+            Select Case TextFormat.LineAlignment
+                Case StringAlignment.Center
+                    lpTM.Translate(0, CSng(-CSng(rct2.Height) / 2))
+                Case StringAlignment.Near
+                Case StringAlignment.Far
+                    lpTM.Translate(0, -rct2.Height)
+            End Select
+
             myGraphicsPath2.Transform(lpTM)
+            If mRegion IsNot Nothing Then mRegion.Dispose()
             mRegion = New Region(myGraphicsPath2)
+            myGraphicsPath.Dispose()
+            myGraphicsPath2.Dispose()
+            lpTM.Dispose()
 
             D2DBounds.SetBound(mBounds, mRegion, e.Graphics)
-            D2DBounds.SetRealBound(mBounds, New D2DPoint() {mDrawPoint, mDrawPoint})
+            D2DBounds.SetRealBound(mRealBounds, New D2DPoint() {mRotatePointA, mRotatePointB})
         Catch ex As Exception
             Throw New Exception("D2DText.PaintNormal: " & ex.Message)
         End Try
@@ -503,7 +532,11 @@ Public Class D2DText
                     lpTM.Translate(0, -rct2.Height)
             End Select
             myGraphicsPath2.Transform(lpTM)
+            If mRegion IsNot Nothing Then mRegion.Dispose()
             mRegion = New Region(myGraphicsPath2)
+            myGraphicsPath.Dispose()
+            myGraphicsPath2.Dispose()
+            lpTM.Dispose()
             D2DBounds.SetBound(mBounds, mRegion, e.Graphics)
             D2DBounds.SetRealBound(mRealBounds, New D2DPoint() {DrawPoint})
         Catch ex As Exception
