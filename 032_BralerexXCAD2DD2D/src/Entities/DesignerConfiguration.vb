@@ -35,8 +35,8 @@ Namespace Entities
 				piXmlWriter.WriteStartElement("CONFIGURATION")
 				piXmlWriter.WriteAttributeString("PAPERWIDTH", PaperWidth.ToString)
 				piXmlWriter.WriteAttributeString("PAPERHEIGHT", PaperHeight.ToString)
-				' Singles are formatted with the current culture and parsed the same way in
-				' Deserialize, so a file reads back only under the same decimal separator.
+				' Singles are formatted with the current culture. Deserialize accepts either decimal
+				' separator, so a file reads back under any culture.
 				piXmlWriter.WriteAttributeString("SCALEFACTOR", ScaleFactor.ToString)
 				piXmlWriter.WriteAttributeString("SCROLLFACTOR", ScrollFactor.ToString)
 				piXmlWriter.WriteAttributeString("SCALEUNIT", CInt(ScaleUnit).ToString)
@@ -70,8 +70,8 @@ Namespace Entities
 
 				lConfiguration.PaperWidth = Convert.ToInt32(piXmlValidatingReader.GetAttribute("PAPERWIDTH"))
 				lConfiguration.PaperHeight = Convert.ToInt32(piXmlValidatingReader.GetAttribute("PAPERHEIGHT"))
-				lConfiguration.ScaleFactor = Convert.ToSingle(piXmlValidatingReader.GetAttribute("SCALEFACTOR"))
-				lConfiguration.ScrollFactor = Convert.ToSingle(piXmlValidatingReader.GetAttribute("SCROLLFACTOR"))
+				lConfiguration.ScaleFactor = ParseSingle(piXmlValidatingReader.GetAttribute("SCALEFACTOR"))
+				lConfiguration.ScrollFactor = ParseSingle(piXmlValidatingReader.GetAttribute("SCROLLFACTOR"))
 				' The cast does not check the number, so any integer becomes an nmScaleUnit value.
 				lConfiguration.ScaleUnit = CType(Convert.ToInt32(piXmlValidatingReader.GetAttribute("SCALEUNIT")), Common.nmScaleUnit)
 				lConfiguration.RuleStep = Convert.ToInt32(piXmlValidatingReader.GetAttribute("RULESTEP"))
@@ -86,6 +86,11 @@ Namespace Entities
 				Throw New Exception("DesignerConfiguration.Deserialize: " & ex.Message)
 			End Try
 
+		End Function
+
+		Private Shared Function ParseSingle(ByVal value As String) As Single
+			If value IsNot Nothing Then value = value.Replace(",", ".")
+			Return Convert.ToSingle(value, System.Globalization.CultureInfo.InvariantCulture)
 		End Function
 
 	End Class
