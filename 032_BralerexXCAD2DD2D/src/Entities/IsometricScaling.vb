@@ -27,6 +27,11 @@ Namespace Entities
         Private mIsometricTempShape As Shape
         Private mGhostBound As GhostBoundShape
         ''' <summary>
+        ''' The first shape transformed while a GhostBound is set. Only its transformations are
+        ''' applied to GhostBound.
+        ''' </summary>
+        Private mGhostBoundSource As Shape
+        ''' <summary>
         ''' Each pair stores the X and Y factors chosen by the first shape. Nothing means not yet
         ''' chosen. Apply and Revert keep separate pairs.
         ''' </summary>
@@ -265,8 +270,8 @@ Namespace Entities
         ''' Applies one transformation to the shape's base shapes, then to its region points, then
         ''' to every point of GhostBound when one is set. The region must move together with the
         ''' geometry, because the direction methods read its corners between steps. GhostBound
-        ''' receives every transformation of every shape passed in, so with several shapes its
-        ''' points are transformed once per shape.
+        ''' receives only the transformations of the first shape passed in while it is set, so
+        ''' with several shapes its points are transformed once, not once per shape.
         ''' </summary>
         Private Sub ApplyTransformation(ByVal piTransformation As BaseTransformation, ByRef piShape As Shape)
             Try
@@ -278,9 +283,12 @@ Namespace Entities
                     piShape.RegionPoint(i).ApplyTransformation(piTransformation)
                 Next
                 If mGhostBound IsNot Nothing Then
-                    For i = 0 To (mGhostBound.CollectionPoint.Count - 1)
-                        mGhostBound.CollectionPoint(i).ApplyTransformation(piTransformation)
-                    Next
+                    If mGhostBoundSource Is Nothing Then mGhostBoundSource = piShape
+                    If piShape Is mGhostBoundSource Then
+                        For i = 0 To (mGhostBound.CollectionPoint.Count - 1)
+                            mGhostBound.CollectionPoint(i).ApplyTransformation(piTransformation)
+                        Next
+                    End If
                 End If
             Catch ex As Exception
                 Throw New Exception("IsometricScaling.ApplyTransformation: " & ex.Message)
