@@ -70,13 +70,14 @@ Public Class MagneticLineCollection
                 ' devo deselezionare ogni linea
                 Me.ClearSelection()
             Else
-                ' An unknown id throws before mSelectedLine changes. The other lines are not
+                ' An unknown id throws before mSelectedLine changes. The other lines are
                 ' deselected first.
                 Dim Index As Integer = Me.GetLine(Value)
                 If Index = -1 Then
                     Throw New MagneticLineNotFoundException
                 Else
                     ' devo selezionare la linea con l'indice pari a index
+                    Me.ClearSelection()
                     CType(Item(Index), D2DLine).Selected = True
                 End If
             End If
