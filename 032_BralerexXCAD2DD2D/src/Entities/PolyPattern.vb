@@ -56,7 +56,11 @@ Namespace Entities
 
 			Try
 
-				Dim lClone As New PolyPattern(mIndexPoint, CType(mNormalPen.Clone, System.Drawing.Pen), CType(mSelectedPen.Clone, System.Drawing.Pen), CType(mGhostPen.Clone, System.Drawing.Pen), mPrintOnPaperPen)
+				Dim lClone As New PolyPattern(mIndexPoint, CType(mNormalPen.Clone, System.Drawing.Pen), CType(mSelectedPen.Clone, System.Drawing.Pen), CType(mGhostPen.Clone, System.Drawing.Pen), If(mPrintOnPaperPen Is Nothing, Nothing, CType(mPrintOnPaperPen.Clone, System.Drawing.Pen)))
+				If mNormalFiller IsNot Nothing Then lClone.NormalFiller = CType(mNormalFiller.Clone, System.Drawing.Brush)
+				If mSelectedFiller IsNot Nothing Then lClone.SelectedFiller = CType(mSelectedFiller.Clone, System.Drawing.Brush)
+				If mGhostFiller IsNot Nothing Then lClone.GhostFiller = CType(mGhostFiller.Clone, System.Drawing.Brush)
+				If mPrintOnPaperFiller IsNot Nothing Then lClone.PrintOnPaperFiller = CType(mPrintOnPaperFiller.Clone, System.Drawing.Brush)
 
 				Return lClone
 
