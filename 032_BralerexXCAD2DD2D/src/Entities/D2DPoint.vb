@@ -184,6 +184,7 @@ Namespace Entities
             ' With the offset at 0, a point at (100,50) gets a hit square from (92,42) to
             ' (108,58).
             Dim rectangolo As Drawing.Rectangle = New Rectangle(c - 8, d - 8, 16, 16)
+            If Not mRegion Is Nothing Then mRegion.Dispose()
             mRegion = New Region(rectangolo)
             ' The region and bounds are updated before the doNotDrawPoints exit, so the bounds
             ' stay current even when the point is not drawn.

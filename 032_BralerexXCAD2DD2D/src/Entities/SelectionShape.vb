@@ -516,7 +516,7 @@ Namespace Entities
                     Dim lCenterX As Single = d(mCenterPoint.X) + e.X
                     Dim lCenterY As Single = d(mCenterPoint.Y) + e.Y
 
-                    Dim lSelectionRectangle As New Rectangle(CInt(lX), CInt(lY), CInt(lX1 - lX), CInt(lY1 - lY))
+                    Dim lSelectionRectangle As New Rectangle(CInt(lX), CInt(lY), CInt(lX1 - lX), CInt(lY3 - lY))
 
                     If CanShowRectangleSelection = True Then
                         Dim lPen As New Pen(Color.Black)
@@ -533,6 +533,7 @@ Namespace Entities
                         e.Graphics.DrawLine(lPen, lX3, lY3, lX, lY)
                         ' Joins the rotate handle to the movable pivot, not to the fixed centre.
                         e.Graphics.DrawLine(lPen, lRotateX, lRotateY, lCenterX, lCenterY)
+                        lPen.Dispose()
                     End If
 
                     'disegno il  centro della figura
@@ -592,7 +593,9 @@ Namespace Entities
                     lPath.AddRectangle(lRotateRectangle)
                     ' Rebuilt on every paint from the painted coordinates. GetMouseMoving only
                     ' checks that it exists.
+                    If mRegion IsNot Nothing Then mRegion.Dispose()
                     mRegion = New Region(lPath)
+                    lPath.Dispose()
                 End If
             Catch ex As Exception
                 Throw New Exception("SelectionShape.Paint: " & ex.Message)
