@@ -571,6 +571,7 @@ Namespace Entities
               ' Each icon region is replaced only when its icon is drawn. When an icon is hidden
               ' or the shape is not selected, the region from the last paint that showed it stays
               ' in place.
+              If mRegionCancella IsNot Nothing Then mRegionCancella.Dispose()
               mRegionCancella = New Region(pathDel)
               e.Graphics.DrawImage(My.Resources.elimina_24, rectanglecanc)
 
@@ -580,6 +581,7 @@ Namespace Entities
             If mViewiconProperty Then
               Dim rectangleprop As New Rectangle(left, topModificato, 24, 24)
               pathsole.AddRectangle(rectangleprop)
+              If mRegionProprietà IsNot Nothing Then mRegionProprietà.Dispose()
               mRegionProprietà = New Region(pathsole)
               e.Graphics.DrawImage(My.Resources.modifica_24, rectangleprop)
 
@@ -597,6 +599,7 @@ Namespace Entities
           If mViewIconDelete AndAlso mSelected Then
             Dim rectanglecanc As New Rectangle(left - 19, topModificato, 16, 16)
             pathDel.AddRectangle(rectanglecanc)
+            If mRegionCancella IsNot Nothing Then mRegionCancella.Dispose()
             mRegionCancella = New Region(pathDel)
             e.Graphics.DrawImage(My.Resources.elimina_16, rectanglecanc)
           End If
@@ -604,6 +607,7 @@ Namespace Entities
           If mViewiconProperty AndAlso mSelected Then
             Dim rectangleprop As New Rectangle(left, topModificato, 16, 16)
             pathsole.AddRectangle(rectangleprop)
+            If mRegionProprietà IsNot Nothing Then mRegionProprietà.Dispose()
             mRegionProprietà = New Region(pathsole)
             e.Graphics.DrawImage(My.Resources.modifica_16, rectangleprop)
 
@@ -615,6 +619,7 @@ Namespace Entities
             ' mRegionSole then covers both rectangles. mRegionProprietà was built before the sun
             ' rectangle was added and covers only its own.
             pathsole.AddRectangle(rectanglesole)
+            If mRegionSole IsNot Nothing Then mRegionSole.Dispose()
             mRegionSole = New Region(pathsole)
             ' Values 0 and 1 pick the first two images; any other value draws the third.
             If iconasole = 0 Then
@@ -639,6 +644,8 @@ Namespace Entities
         End If
 
       End If
+      pathDel.Dispose()
+      pathsole.Dispose()
 
     End Sub
 
@@ -806,7 +813,7 @@ Namespace Entities
             ' rotated vertical. Each following line is moved forward by one spacing after the
             ' previous one is added.
             If l.Text.Contains(vbCrLf) Then
-              SpostamentoXPerConsiderareAreaErrataDiVisualizzaz = SpostamentoXPerConsiderareAreaErrataDiVisualizzaz - ((spazioVerticaleTraLinee * SenoRotazione) / (2 * ScalaDisegno))
+              SpostamentoXPerConsiderareAreaErrataDiVisualizzaz = SpostamentoXPerConsiderareAreaErrataDiVisualizzaz - ((spazioVerticaleTraLinee * SenoRotazione) / 2)
               SpostamentoYPerConsiderareAreaErrataDiVisualizzaz = SpostamentoYPerConsiderareAreaErrataDiVisualizzaz - (spazioVerticaleTraLinee * CosenoRotazione) / 2
             End If
             For Each str As String In linee
@@ -899,7 +906,7 @@ Namespace Entities
       Dim linedef As String = "<line x1=""{0}"" y1=""{1}"" x2=""{2}"" y2=""{3}"" style=""stroke:rgb({4},{5},{6});stroke-width:{7};{8}"" />"
       Dim polygondef As String = "<polygon points=""{0}"" style=""stroke:rgb({1},{2},{3});stroke-width:{4};fill:rgb({5},{6},{7});{8};{9}"" />"
       Dim polylinedef As String = "<polyline points=""{0}"" style=""stroke:rgb({1},{2},{3});stroke-width:{4};{5}"" />"
-      Dim textdef As String = "<text x=""{0}"" y=""{1}"" text-anchor=""{2}"" vertical-align=""{3}"" {4} fill=rgb({5},{6},{7}) {8}>{9}</text>"
+      Dim textdef As String = "<text x=""{0}"" y=""{1}"" text-anchor=""{2}"" vertical-align=""{3}"" {4} fill=""rgb({5},{6},{7})"" {8}>{9}</text>"
       Dim strokeopacity As String = "stroke-opacity:{0}"
       Dim fillopacity As String = "fill-opacity:{0}"
       Dim transformdef As String = "transform=""rotate({0} {1},{2})"""
@@ -940,11 +947,13 @@ Namespace Entities
 
             'COLORE FILL
             If TypeOf l.Pattern.NormalFiller Is SolidBrush Then
-              ' Any filler that is not a SolidBrush is cast to HatchBrush. Any other brush type
-              ' throws, which ends the export through the catch at the end.
+              ' A filler that is neither a SolidBrush nor a HatchBrush, such as a gradient, gives
+              ' Color.Empty, so the shape is written with a transparent fill.
               col = CType(l.Pattern.NormalFiller, SolidBrush).Color
-            Else
+            ElseIf TypeOf l.Pattern.NormalFiller Is HatchBrush Then
               col = CType(l.Pattern.NormalFiller, HatchBrush).ForegroundColor
+            Else
+              col = Color.Empty
             End If
 
             vString9 = col.R.ToString
@@ -1022,8 +1031,10 @@ Namespace Entities
             'COLORE FILL
             If TypeOf l.Pattern.NormalFiller Is SolidBrush Then
               col = CType(l.Pattern.NormalFiller, SolidBrush).Color
-            Else
+            ElseIf TypeOf l.Pattern.NormalFiller Is HatchBrush Then
               col = CType(l.Pattern.NormalFiller, HatchBrush).ForegroundColor
+            Else
+              col = Color.Empty
             End If
 
             vString9 = col.R.ToString
@@ -1051,8 +1062,8 @@ Namespace Entities
             vString12 = String.Empty
             Select Case l.TextFormat.Alignment
               Case StringAlignment.Center : vString12 = "middle"
-              Case StringAlignment.Far : vString12 = "start"
-              Case StringAlignment.Near : vString12 = "end"
+              Case StringAlignment.Far : vString12 = "end"
+              Case StringAlignment.Near : vString12 = "start"
             End Select
             vString13 = String.Empty
             Select Case l.TextFormat.LineAlignment
@@ -1083,7 +1094,7 @@ Namespace Entities
 
 
             For Each t As String In testo
-              Come = String.Format(textdef, New Object() {x.ToString, y.ToString, vString12, vString13, vString16, vString2, vString3, vString4, vString14, t})
+              Come = String.Format(textdef, New Object() {x.ToString, y.ToString, vString12, vString13, vString16, vString2, vString3, vString4, vString14, System.Security.SecurityElement.Escape(t)})
               s.AppendLine(Come)
               ' y is an Integer, so each step is rounded when it is added.
               y += (l.DrawFont.Size * ScalaDisegno * 5)
@@ -1107,7 +1118,7 @@ Namespace Entities
       On Error Resume Next
       ' With On Error Resume Next, a failing statement is skipped and execution continues with the
       ' next one. Styles are matched by FontFilename against the family name, ignoring case. A new
-      ' style is always named StileTesto and is returned by that name.
+      ' style is named StileTesto followed by the current style count and is returned by that name.
       Err.Clear()
       Dim lStile As WW.Cad.Model.Tables.DxfTextStyle
       Dim lIdx As Integer
@@ -1116,9 +1127,10 @@ Namespace Entities
           Return model.TextStyles.Item(lIdx)
         End If
       Next
-      lStile = New WW.Cad.Model.Tables.DxfTextStyle("StileTesto", FontName)
+      Dim lNomeStile As String = "StileTesto" & model.TextStyles.Count.ToString
+      lStile = New WW.Cad.Model.Tables.DxfTextStyle(lNomeStile, FontName)
       model.TextStyles.Add(lStile)
-      Return model.TextStyles.Item("StileTesto")
+      Return model.TextStyles.Item(lNomeStile)
     End Function
 
 #End Region
@@ -1170,7 +1182,7 @@ Namespace Entities
         lShape.Id = mId & "_CLONED"
         lShape.IsGhost = mIsGhost
         If mRegion IsNot Nothing Then lShape.mRegion = mRegion.Clone()
-        lShape.Selected = lShape.Selected
+        lShape.Selected = mSelected
         lShape.Visible = mVisible
         lShape.Bloccata = pBloccata
         lShape.GuidOggettoRappresentato = pGuidOggettoRappresentato
