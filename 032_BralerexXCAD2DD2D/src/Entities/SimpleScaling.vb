@@ -114,7 +114,7 @@ Namespace Entities
 
 #Region "Revert"
         ''' <summary>
-        ''' Builds the matrix from the negated factors chosen by ScaleType. It touches only points
+        ''' Builds the matrix from the reciprocal factors chosen by ScaleType. It touches only points
         ''' that accept the action type, as Apply does.
         ''' </summary>
         Public Overrides Sub Revert(ByRef piPoint As D2DPoint)
@@ -132,19 +132,19 @@ Namespace Entities
                     'Genera la matrice di trasformazione
                     Select Case mScaleType
                         Case Common.nmScaleType.ScaleBothByX
-                            mCalculateMatrix.Scale(-mScaleX, -mScaleX)
+                            mCalculateMatrix.Scale(1.0F / mScaleX, 1.0F / mScaleX)
 
                         Case Common.nmScaleType.ScaleBothByY
-                            mCalculateMatrix.Scale(-mScaleY, -mScaleY)
+                            mCalculateMatrix.Scale(1.0F / mScaleY, 1.0F / mScaleY)
 
                         Case Common.nmScaleType.ScaleOnlyX
-                            mCalculateMatrix.Scale(-mScaleX, 0.0F)
+                            mCalculateMatrix.Scale(1.0F / mScaleX, 1.0F)
 
                         Case Common.nmScaleType.ScaleOnlyY
-                            mCalculateMatrix.Scale(0.0F, -mScaleY)
+                            mCalculateMatrix.Scale(1.0F, 1.0F / mScaleY)
 
                         Case Common.nmScaleType.ScaleBoth
-                            mCalculateMatrix.Scale(-mScaleX, -mScaleY)
+                            mCalculateMatrix.Scale(1.0F / mScaleX, 1.0F / mScaleY)
 
                     End Select
 
