@@ -87,6 +87,7 @@ Namespace Groups
                 laMatrix.Reset()
                 laMatrix.Translate(piX, piY)
                 laMatrix.TransformPoints(lpPoints)
+                laMatrix.Dispose()
 
                 'Setto la posizione dei punti relativi a questa operazione
                 For I = 0 To poPoints.Count() - 1
@@ -273,6 +274,7 @@ Namespace Groups
                     ' its original center, now turned by lfRotation.
                     laMatrix.Translate(lfCenterPointX - lpPoints(8).X, lfCenterPointY - lpPoints(8).Y)
                     laMatrix.TransformPoints(lpPoints)
+                    laMatrix.Dispose()
 
                     Dim loList As New List(Of Entities.D2DPoint)
                     For I = 0 To lpPoints.Length() - 1
