@@ -405,16 +405,17 @@ Namespace Printing
                     ' 200×100 px image and BMPP_Scala = 10, that is 20×10.
                     BMPLen_A = ImgLogo.Width / BMPP_Scala
                     BMPLen_L = ImgLogo.Height / BMPP_Scala
+                    ImgLogo.Dispose()
 
                     Dim p1, p2 As New PointF(0, 0)
 
                     ' With that 20×10 logo, ScalaEsterna = 1, ScaleFactor = 1 and origin (50, 30),
-                    ' these four points widen the box to X 40..60 and Y 20..40. Vertically that
-                    ' covers the full logo height on each side of the origin.
+                    ' these four points widen the box to X 40..60 and Y 25..35. Vertically that
+                    ' covers half the logo height on each side of the origin.
                     p1.X = (DXFOxZ - BMPLen_A / 2 * ScalaEsterna) / ScaleFactor
                     p1.Y = (DXFOyZ - BMPLen_L / 2 * ScalaEsterna) / ScaleFactor
                     p2.X = (DXFOxZ + BMPLen_A / 2 * ScalaEsterna) / ScaleFactor
-                    p2.Y = (DXFOyZ - BMPLen_L * ScalaEsterna) / ScaleFactor
+                    p2.Y = (DXFOyZ - BMPLen_L / 2 * ScalaEsterna) / ScaleFactor
 
                     If p1.X < lPlx Then lPlx = p1.X
                     If p1.Y < lPly Then lPly = p1.Y
@@ -429,7 +430,7 @@ Namespace Printing
                     p1.X = (DXFOxZ - BMPLen_A / 2 * ScalaEsterna) / ScaleFactor
                     p1.Y = (DXFOyZ + BMPLen_L / 2 * ScalaEsterna) / ScaleFactor
                     p2.X = (DXFOxZ + BMPLen_A / 2 * ScalaEsterna) / ScaleFactor
-                    p2.Y = (DXFOyZ + BMPLen_L * ScalaEsterna) / ScaleFactor
+                    p2.Y = (DXFOyZ + BMPLen_L / 2 * ScalaEsterna) / ScaleFactor
 
                     If p1.X < lPlx Then lPlx = p1.X
                     If p1.Y < lPly Then lPly = p1.Y
@@ -539,6 +540,7 @@ Namespace Printing
                     BMPLen_L = D2DConvert.MillimeterToPixel(BMPLen_L, e.Graphics.DpiY) / ScaleFactor
 
                     e.Graphics.DrawImage(ImgLogo, z_DXFOxZ, z_DXFOyZ, BMPLen_A, BMPLen_L)
+                    ImgLogo.Dispose()
 
                 Else
                     For ri As Integer = 0 To ListaLinee.Count - 1
@@ -561,6 +563,7 @@ Namespace Printing
                                     / ScaleFactor - lShapeBounds.Y + lTranslatedBounds.Y
 
                         e.Graphics.DrawLine(tPen, p1, p2)
+                        tPen.Dispose()
 
                         rLine = Nothing
                     Next
@@ -592,16 +595,16 @@ Namespace Printing
                         ' its centre at 350; against a margin area 100..900 (middle 500) it counts
                         ' as left.
                         If (OldlLeft + OldlRight) / 2 + (lTranslatedBounds.Left - lNewTranslatedBounds.Left) <= lLeftPixel + lWidthPixel / 2 Then
-                            lShapeBounds.Offset(-D2DConvert.MillimeterToPixel(DL, e.Graphics.DpiX), 0)
-                        Else
                             lShapeBounds.Offset(D2DConvert.MillimeterToPixel(DL, e.Graphics.DpiX), 0)
+                        Else
+                            lShapeBounds.Offset(-D2DConvert.MillimeterToPixel(DL, e.Graphics.DpiX), 0)
 
                         End If
 
                         If (OldlTop + OldlBottom) / 2 + (lTranslatedBounds.Top - lNewTranslatedBounds.Top) <= lTopPixel + lHeightPixel / 2 Then
-                            lShapeBounds.Offset(0, -D2DConvert.MillimeterToPixel(DH, e.Graphics.DpiY))
-                        Else
                             lShapeBounds.Offset(0, D2DConvert.MillimeterToPixel(DH, e.Graphics.DpiY))
+                        Else
+                            lShapeBounds.Offset(0, -D2DConvert.MillimeterToPixel(DH, e.Graphics.DpiY))
                         End If
 
                     End If
