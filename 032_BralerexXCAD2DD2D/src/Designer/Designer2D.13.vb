@@ -225,7 +225,9 @@ Partial Public Class Designer2D
             context = BufferedGraphicsManager.Current
             ' The maximum buffer size is one pixel larger than picMain in each direction.
             context.MaximumBuffer = New Size(picMain.Width + 1, picMain.Height + 1)
-            grafx = context.Allocate(Me.CreateGraphics, New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim graficaFinestra As Graphics = Me.CreateGraphics()
+            grafx = context.Allocate(graficaFinestra, New Rectangle(0, 0, Me.Width, Me.Height))
+            graficaFinestra.Dispose()
             grafx.Graphics.Clear(Color.White)
 
             grafx.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality

@@ -70,7 +70,9 @@ Partial Public Class Designer2D
 
             ' The buffer covers the whole control and starts white, so the CAD background always
             ' sits on white.
-            grafx = context.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, Me.Width, Me.Height))
+            Dim graficaFinestra As Graphics = Me.CreateGraphics()
+            grafx = context.Allocate(graficaFinestra, New Rectangle(0, 0, Me.Width, Me.Height))
+            graficaFinestra.Dispose()
             grafx.Graphics.Clear(Color.White)
 
             If pNomeFileBMP <> "" Then
@@ -160,7 +162,11 @@ prossimoSegmento:
                             grafx.Graphics.RotateTransform(-.Rotazione * 180 / Math.PI)
 
                             ' Texts whose scaled size falls outside 0.1 to 50000 are not drawn.
-                            If testoFont.Size > 0.1 AndAlso testoFont.Size < 50000 Then grafx.Graphics.DrawString(.Testo, testoFont, New Drawing.SolidBrush(.Colore), 0, 0, sf)
+                            Dim testoBrush As New Drawing.SolidBrush(.Colore)
+                            If testoFont.Size > 0.1 AndAlso testoFont.Size < 50000 Then grafx.Graphics.DrawString(.Testo, testoFont, testoBrush, 0, 0, sf)
+                            testoBrush.Dispose()
+                            testoFont.Dispose()
+                            p.Dispose()
 
                         End If
 
@@ -647,9 +653,9 @@ MARTELLA:
                 ColoreGriglia.Color = pColoreGriglia
 
                 For i = 0 To 1000
-                    ' Same two-cursor exit test as for X, here against Height + coy and with a
+                    ' Same two-cursor exit test as for X, here against Height - coy and with a
                     ' 1001-iteration cap.
-                    If X2 > Height + coy And Y2 <= mPosMin - coy Then Exit For
+                    If X2 > Height - coy And Y2 <= mPosMin - coy Then Exit For
                     e.Graphics.DrawLine(ColoreGriglia, -LL, X2, LL, X2)
                     X2 += iStep
                     e.Graphics.DrawLine(ColoreGriglia, -LL, Y2, LL, Y2)
@@ -662,7 +668,7 @@ MARTELLA:
                 Y2 = X2
                 ColoreGriglia.Color = pColoreGrigliaChiaro
                 For i = 0 To 1000
-                    If X2 > Height + coy And Y2 <= mPosMin - coy Then Exit For
+                    If X2 > Height - coy And Y2 <= mPosMin - coy Then Exit For
                     e.Graphics.DrawLine(ColoreGriglia, -LL, X2, LL, X2)
                     X2 += iStep * 10
                     e.Graphics.DrawLine(ColoreGriglia, -LL, Y2, LL, Y2)
@@ -770,9 +776,10 @@ MARTELLA:
 
             'Less
             iStep *= 10
-            ' Vertical majors use the Y step, but the sub-ticks reuse NstepX from the horizontal
-            ' ruler. They fall on fifths of the Y major only when both normalized steps are equal.
+            ' Vertical majors use the Y step, and NstepX is set to it so the sub-ticks fall on
+            ' fifths of the Y major.
             Y1 = pOrigine_Y - CInt(pOrigine_Y / iStep) * iStep
+            NstepX = iStep
 
             For i = 0 To 10000
                 If Y1 > 0 Then
@@ -864,31 +871,33 @@ MARTELLA:
 
 
             'Snappato
+            Dim penSnap As New Pen(Color.RoyalBlue, 2)
             Select Case pPosizioneMouse_Snappato_MostraSimbolo
                 Case ETIPOSNAP.MAGNETICO_X
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 2), pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y + 10, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y - 10)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y + 10, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y - 10)
                 Case ETIPOSNAP.MAGNETICO_Y
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 2), pPosizioneMouse_Snappato_x - 10, pPosizioneMouse_Snappato_y, pPosizioneMouse_Snappato_x + 10, pPosizioneMouse_Snappato_y)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x - 10, pPosizioneMouse_Snappato_y, pPosizioneMouse_Snappato_x + 10, pPosizioneMouse_Snappato_y)
                 Case ETIPOSNAP.MEDIANO
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 2), pPosizioneMouse_Snappato_x - 12, pPosizioneMouse_Snappato_y + 12, pPosizioneMouse_Snappato_x + 12, pPosizioneMouse_Snappato_y + 12)
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 2), pPosizioneMouse_Snappato_x - 12, pPosizioneMouse_Snappato_y - 12, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y - 12)
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 2), pPosizioneMouse_Snappato_x + 12, pPosizioneMouse_Snappato_y - 12, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y - 12)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x - 12, pPosizioneMouse_Snappato_y + 12, pPosizioneMouse_Snappato_x + 12, pPosizioneMouse_Snappato_y + 12)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x - 12, pPosizioneMouse_Snappato_y - 12, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y - 12)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x + 12, pPosizioneMouse_Snappato_y - 12, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y - 12)
                 Case ETIPOSNAP.PUNTO
-                    e.Graphics.DrawRectangle(New Pen(Color.RoyalBlue, 2), pPosizioneMouse_Snappato_x - 6, pPosizioneMouse_Snappato_y - 6, 12, 12)
+                    e.Graphics.DrawRectangle(penSnap, pPosizioneMouse_Snappato_x - 6, pPosizioneMouse_Snappato_y - 6, 12, 12)
                 Case ETIPOSNAP.VICINO
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 1 + 1), pPosizioneMouse_Snappato_x - 5, pPosizioneMouse_Snappato_y + 5, pPosizioneMouse_Snappato_x + 5, pPosizioneMouse_Snappato_y - 5)
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 1 + 1), pPosizioneMouse_Snappato_x - 5, pPosizioneMouse_Snappato_y - 5, pPosizioneMouse_Snappato_x + 5, pPosizioneMouse_Snappato_y + 5)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x - 5, pPosizioneMouse_Snappato_y + 5, pPosizioneMouse_Snappato_x + 5, pPosizioneMouse_Snappato_y - 5)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x - 5, pPosizioneMouse_Snappato_y - 5, pPosizioneMouse_Snappato_x + 5, pPosizioneMouse_Snappato_y + 5)
                     e.Graphics.DrawLine(LineaCostruzione_PennaDash, PosizioneMousePivot1_X, PosizioneMousePivot1_y, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y)
                 Case ETIPOSNAP.NORMALE
                     ' The NORMALE marker is a 12-pixel square corner built from the direction (dx,
                     ' dy) and its perpendicular (-dy, dx), so it turns with the line from pivot 1.
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 1 + 1), pPosizioneMouse_Snappato_x + 12 * dx, pPosizioneMouse_Snappato_y + 12 * dy, pPosizioneMouse_Snappato_x + 12 * dx - 12 * dy, pPosizioneMouse_Snappato_y + 12 * dy + 12 * dx)
-                    e.Graphics.DrawLine(New Pen(Color.RoyalBlue, 1 + 1), pPosizioneMouse_Snappato_x + 12 * dx - 12 * dy, pPosizioneMouse_Snappato_y + 12 * dy + 12 * dx, pPosizioneMouse_Snappato_x - 12 * dy, pPosizioneMouse_Snappato_y + 12 * dx)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x + 12 * dx, pPosizioneMouse_Snappato_y + 12 * dy, pPosizioneMouse_Snappato_x + 12 * dx - 12 * dy, pPosizioneMouse_Snappato_y + 12 * dy + 12 * dx)
+                    e.Graphics.DrawLine(penSnap, pPosizioneMouse_Snappato_x + 12 * dx - 12 * dy, pPosizioneMouse_Snappato_y + 12 * dy + 12 * dx, pPosizioneMouse_Snappato_x - 12 * dy, pPosizioneMouse_Snappato_y + 12 * dx)
                     e.Graphics.DrawLine(LineaCostruzione_PennaDash, PosizioneMousePivot1_X, PosizioneMousePivot1_y, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y)
 
                 Case ETIPOSNAP.NESSUNO
 
             End Select
+            penSnap.Dispose()
 
             ' Conversione di scala
             dx *= scala_e
@@ -945,11 +954,11 @@ MARTELLA:
                     Select Case Pivot_Allinea
                         Case 0 ' Asse
                         Case 1
-                            e.Graphics.DrawString("E", Font, Brushes.Black, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y / 2)
+                            e.Graphics.DrawString("E", Font, Brushes.Black, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y)
                         Case 2
-                            e.Graphics.DrawString("I", Font, Brushes.Black, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y / 2)
+                            e.Graphics.DrawString("I", Font, Brushes.Black, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y)
                         Case 3
-                            e.Graphics.DrawString("M", Font, Brushes.Black, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y / 2)
+                            e.Graphics.DrawString("M", Font, Brushes.Black, pPosizioneMouse_Snappato_x, pPosizioneMouse_Snappato_y)
                     End Select
                     TorP.Dispose()
 
@@ -1225,7 +1234,7 @@ MARTELLA:
         End If
         If ListaPuntiCollegati2 IsNot Nothing AndAlso ListaPuntiCollegati2.Count > 0 Then
             ' Poligono
-            If PuntiCollegatiPoligono And pListaPuntiCollegati.Count >= 3 Then
+            If PuntiCollegatiPoligono And ListaPuntiCollegati2.Count >= 3 Then
                 Dim Brush As New SolidBrush(Color.FromArgb(100, 192, 192, 192))
                 e.Graphics.FillPolygon(Brush, ListaPuntiCollegati2.ToArray)
                 Brush.Dispose()
@@ -1664,7 +1673,11 @@ MARTELLA:
                 e.Graphics.RotateTransform(Misura_rg)
                 ' ClearType is used only for this label; the hint is restored right after.
                 e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
-                e.Graphics.DrawString(Misura_Testo, New Font("Segoe UI", 12, FontStyle.Bold), New SolidBrush(Color.Black), 0, 0, sf)
+                Dim fontMisura As New Font("Segoe UI", 12, FontStyle.Bold)
+                Dim brushMisura As New SolidBrush(Color.Black)
+                e.Graphics.DrawString(Misura_Testo, fontMisura, brushMisura, 0, 0, sf)
+                fontMisura.Dispose()
+                brushMisura.Dispose()
                 e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 e.Graphics.ResetTransform()
                 sf.Dispose()
