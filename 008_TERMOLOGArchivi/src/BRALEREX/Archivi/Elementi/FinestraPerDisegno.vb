@@ -90,7 +90,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
       ' This check runs on the area size before LL and HH are replaced by the geometry size.
       ' Associated frames make HH nonzero even when HFin is zero.
-      If LL = 0 Or HH = 0 Then Exit Sub
+      If LL = 0 Or HH = 0 Then GoTo FineDisegno
 
       If secondoSerramento = True Then
         LL = secondoGeometria.Larghezza
@@ -160,7 +160,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
       ' An empty bounding box stops the drawing here, which also keeps G.Width out of the divisor
       ' below.
-      If G.Width = 0 Then Exit Sub
+      If G.Width = 0 Then GoTo FineDisegno
 
       'calcolo reale rapporto m2 su ingombro esterno
       If G.Width <> 0 Then
@@ -368,6 +368,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
         'asse laterale sinistro
         'la dime tra una riga e un'altra
+        st.Dispose()
         st = New StringFormat
 
         ' The height chain sits distanza left of the first x, and the overall height one distanza
@@ -434,14 +435,16 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
       'criterio verticale
 
-      PS = ll2 + G.Width * m2 / 2
+      PS = ll2 + (G.Left + G.Width / 2) * m2
       ' PS is now the horizontal centre of the bounding box and PI its top, so frames above and
       ' below are centred on the window.
-      PI = yCornice
+      PI = yCornice + G.Top * m2
+      yCornice = PI
 
       'cornici sopra
 
       Dim testa2 As New StringFormat
+      Dim fontCornici As New Font("Tahoma", 7, FontStyle.Regular)
 
       'entra in ogni elemento delle finestre associate
       testa2.LineAlignment = StringAlignment.Center
@@ -469,7 +472,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
         canvas.FillRectangle(Brushes.WhiteSmoke, rt)
         canvas.DrawRectangle(pen2r, rt)
-        canvas.DrawString(Finestre_Associazioni(Z).Descrizione, New Font("Tahoma", 7, FontStyle.Regular), System.Drawing.Brushes.Black, rt, testa2)
+        canvas.DrawString(Finestre_Associazioni(Z).Descrizione, fontCornici, System.Drawing.Brushes.Black, rt, testa2)
 
       Next
 
@@ -491,7 +494,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
         canvas.FillRectangle(Brushes.WhiteSmoke, rt)
         canvas.DrawRectangle(pen2r, rt)
-        canvas.DrawString(Finestre_Associazioni(Z).Descrizione, New Font("Tahoma", 7, FontStyle.Regular), System.Drawing.Brushes.Black, rt, testa2)
+        canvas.DrawString(Finestre_Associazioni(Z).Descrizione, fontCornici, System.Drawing.Brushes.Black, rt, testa2)
 
         yCornice += st4
 
@@ -548,7 +551,9 @@ Namespace Global.TERMOLOG.Archivi.Elementi
           puntiDistanziatore(6) = New PointF(r - mmbordo - z, rr - mmbordo - spessDistanziatore - u)
           puntiDistanziatore(7) = New PointF(r - mmbordo, rr - mmbordo - spessDistanziatore)
 
-          canvas.FillPolygon(New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, Color.Silver, Color.White), puntiDistanziatore)
+          Dim brushTratteggio As New Drawing2D.HatchBrush(Drawing2D.HatchStyle.BackwardDiagonal, Color.Silver, Color.White)
+          canvas.FillPolygon(brushTratteggio, puntiDistanziatore)
+          brushTratteggio.Dispose()
           canvas.DrawPolygon(pen2r, puntiDistanziatore)
 
           ' Points 4 and 5 move 2 inward and 2 up so the grey strip of height delta/2 sits inside
@@ -557,8 +562,8 @@ Namespace Global.TERMOLOG.Archivi.Elementi
           puntiDistanziatore(5).X -= 2
           puntiDistanziatore(4).Y -= 2
           puntiDistanziatore(5).Y -= 2
-          canvas.FillRectangle(New SolidBrush(Color.Gray), puntiDistanziatore(4).X, puntiDistanziatore(4).Y - delta / 2, puntiDistanziatore(5).X - puntiDistanziatore(4).X, delta / 2)
-          canvas.DrawRectangle(New Pen(Color.Gray), puntiDistanziatore(4).X, puntiDistanziatore(4).Y - delta / 2, puntiDistanziatore(5).X - puntiDistanziatore(4).X, delta / 2)
+          canvas.FillRectangle(Brushes.Gray, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - delta / 2, puntiDistanziatore(5).X - puntiDistanziatore(4).X, delta / 2)
+          canvas.DrawRectangle(Pens.Gray, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - delta / 2, puntiDistanziatore(5).X - puntiDistanziatore(4).X, delta / 2)
 
           ' Each pane is drawn 1.8 spacer thicknesses tall, 36 units here.
           Dim interasse As Single = spessDistanziatore * 1.8
@@ -568,19 +573,19 @@ Namespace Global.TERMOLOG.Archivi.Elementi
           Select Case NumeroCamere
 
             Case 1
-              canvas.FillRectangle(New SolidBrush(Color.WhiteSmoke), puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
+              canvas.FillRectangle(Brushes.WhiteSmoke, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
               canvas.DrawRectangle(pen2r, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
             Case 2
-              canvas.FillRectangle(New SolidBrush(Color.WhiteSmoke), puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
+              canvas.FillRectangle(Brushes.WhiteSmoke, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
               canvas.DrawRectangle(pen2r, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
-              canvas.FillRectangle(New SolidBrush(Color.WhiteSmoke), puntiDistanziatore(5).X - Leg_B_Grezzo * m2, puntiDistanziatore(5).Y - interasse, Leg_B_Grezzo * m2, interasse)
+              canvas.FillRectangle(Brushes.WhiteSmoke, puntiDistanziatore(5).X - Leg_B_Grezzo * m2, puntiDistanziatore(5).Y - interasse, Leg_B_Grezzo * m2, interasse)
               canvas.DrawRectangle(pen2r, puntiDistanziatore(5).X - Leg_B_Grezzo * m2, puntiDistanziatore(5).Y - interasse, Leg_B_Grezzo * m2, interasse)
             Case 3
-              canvas.FillRectangle(New SolidBrush(Color.WhiteSmoke), puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
+              canvas.FillRectangle(Brushes.WhiteSmoke, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
               canvas.DrawRectangle(pen2r, puntiDistanziatore(4).X, puntiDistanziatore(4).Y - interasse, Leg_A_Grezzo * m2, interasse)
-              canvas.FillRectangle(New SolidBrush(Color.WhiteSmoke), puntiDistanziatore(4).X + (Leg_A_Grezzo + Leg_C_Grezzo) * m2, puntiDistanziatore(4).Y - interasse, Leg_B_Grezzo * m2, interasse)
+              canvas.FillRectangle(Brushes.WhiteSmoke, puntiDistanziatore(4).X + (Leg_A_Grezzo + Leg_C_Grezzo) * m2, puntiDistanziatore(4).Y - interasse, Leg_B_Grezzo * m2, interasse)
               canvas.DrawRectangle(pen2r, puntiDistanziatore(4).X + (Leg_A_Grezzo + Leg_C_Grezzo) * m2, puntiDistanziatore(4).Y - interasse, Leg_B_Grezzo * m2, interasse)
-              canvas.FillRectangle(New SolidBrush(Color.WhiteSmoke), puntiDistanziatore(5).X - Pos_C_Grezzo * m2, puntiDistanziatore(5).Y - interasse, Pos_C_Grezzo * m2, interasse)
+              canvas.FillRectangle(Brushes.WhiteSmoke, puntiDistanziatore(5).X - Pos_C_Grezzo * m2, puntiDistanziatore(5).Y - interasse, Pos_C_Grezzo * m2, interasse)
               canvas.DrawRectangle(pen2r, puntiDistanziatore(5).X - Pos_C_Grezzo * m2, puntiDistanziatore(5).Y - interasse, Pos_C_Grezzo * m2, interasse)
           End Select
 
@@ -588,9 +593,20 @@ Namespace Global.TERMOLOG.Archivi.Elementi
           penPunti.DashStyle = Drawing2D.DashStyle.Dot
           ' Dotted line at the top of the panes, spanning the spacer plus dim3 on each side.
           canvas.DrawLine(penPunti, puntiDistanziatore(2).X - dim3, puntiDistanziatore(2).Y - interasse + delta - 2, puntiDistanziatore(0).X + dim3, puntiDistanziatore(2).Y - interasse + delta - 2)
+          penPunti.Dispose()
         End If
 
       End If
+
+FineDisegno:
+      If fontQuota IsNot Nothing Then fontQuota.Dispose()
+      If pen1r IsNot Nothing Then pen1r.Dispose()
+      If pen2r IsNot Nothing Then pen2r.Dispose()
+      If brushVetro IsNot Nothing Then brushVetro.Dispose()
+      If brushEssenza IsNot Nothing Then brushEssenza.Dispose()
+      If st IsNot Nothing Then st.Dispose()
+      If testa2 IsNot Nothing Then testa2.Dispose()
+      If fontCornici IsNot Nothing Then fontCornici.Dispose()
 
     End Sub
 
