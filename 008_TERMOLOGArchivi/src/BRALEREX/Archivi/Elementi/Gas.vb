@@ -133,12 +133,12 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
-                Return True
+                Return False
             End Try
         End Function
 
         Public Function WriteOnDB(ByVal nomeDB As String) As Boolean
-            On Error Resume Next
+            On Error GoTo ErroreScrittura
 
             ' A missing database file returns False before any command is built.
             If Not File.Exists(nomeDB) Then Return False
@@ -169,6 +169,9 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
             End Using
             Return True
+ErroreScrittura:
+            LogWriter.Log.WriteException(Err.GetException())
+            Return False
         End Function
 
 #End Region
