@@ -45,14 +45,18 @@ Namespace Global.TERMOLOG.Archivi.Elementi
         ''' </summary>
         Public Shared Sub TogglePreferito(id As Integer, nomedb As String)
             Dim cn As SqlCeConnection = clHelperDBSqlCE.getConnection(nomedb)
-            Dim cmd As SqlCeCommand = cn.CreateCommand()
+            Try
+                Using cmd As SqlCeCommand = cn.CreateCommand()
 
-            ' The bit is flipped inside one UPDATE statement, so no read is needed first. The id
-            ' is an Integer, so only its digits and sign go into the command text. A non-matching
-            ' id updates no row and raises no error.
-            cmd.CommandText = "UPDATE Caldaie SET Preferito=~Preferito WHERE id=" & id.ToString()
-            cmd.ExecuteNonQuery()
-            cn.Close()
+                    ' The bit is flipped inside one UPDATE statement, so no read is needed first. The id
+                    ' is an Integer, so only its digits and sign go into the command text. A non-matching
+                    ' id updates no row and raises no error.
+                    cmd.CommandText = "UPDATE Caldaie SET Preferito=~Preferito WHERE id=" & id.ToString()
+                    cmd.ExecuteNonQuery()
+                End Using
+            Finally
+                cn.Close()
+            End Try
 
         End Sub
 
@@ -282,7 +286,6 @@ Namespace Global.TERMOLOG.Archivi.Elementi
         ''' per serializzare in xml
         ''' </summary>
         Public Sub WriteXml(ByVal writer As XmlWriter) Implements IXmlSerializable.WriteXml
-            On Error Resume Next
 
             ' Saving fills in an empty Autore on the object itself, not only in the output.
             If Me.Autore = "" Then
