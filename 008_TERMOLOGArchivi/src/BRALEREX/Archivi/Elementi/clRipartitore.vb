@@ -65,6 +65,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
         ' create a new object instead.
         If _id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then
             ' quando c'è un id nullo esce. meglio istanziare un nuovo oggetto vuoto
+            If closeConnection AndAlso connection IsNot Nothing Then connection.Close()
             Return 0
         End If
 
@@ -500,6 +501,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
 
         Dim strFileTemp As String = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "Ripartitore.doc")
         GestoreTxtControl.SalvaFile(TextControl1, strFileTemp)
+        TextControl1.Dispose()
 
         Return strFileTemp
     End Function
