@@ -51,6 +51,7 @@ Public Class Poligono
     End Property
     Public Shadows Sub clear()
         MyBase.Clear()
+        mChiuso = False
         mArea = 0
         mperimetro = 0
     End Sub
@@ -58,8 +59,8 @@ Public Class Poligono
     Public Shadows Function Add(ByVal Punto As Punto) As Integer
         Dim Indice As Integer = 0
         Indice = MyBase.Add(Punto)
-        ' The area is refreshed only here and in the other Add. The Item setter, Trasla and
-        ' Inflate leave mArea as it was.
+        ' The area is refreshed here, in the other Add and in Inflate. The Item setter and
+        ' Trasla leave mArea as it was.
         mArea = CalcolaArea()
         Return Indice
     End Function
@@ -189,6 +190,7 @@ Public Class Poligono
             ' after all four are added.
             MyBase.removeat(0)
             MyBase.removeat(0)
+            mArea = CalcolaArea()
         End If
     End Sub
     Public Function GetIngobmro() As RectangleF
@@ -231,7 +233,7 @@ Public Class Poligono
         If y2 < 0 Then
             y2 = 0
         End If
-        Dim l As New WW.Math.Geometry.Segment2D((x1 + deltax), (y1 + deltax), x2, y2)
+        Dim l As New WW.Math.Geometry.Segment2D((x1 + deltax), y1, (x2 + deltax), y2)
         Return l
     End Function
     Public Function GetSchema() As XmlSchema Implements IXmlSerializable.GetSchema
