@@ -153,6 +153,7 @@ Public Class Globale
         ' Blocks the calling thread until the external tool exits. If it cannot start, the error
         ' is skipped and the sub returns.
         myprocess.WaitForExit()
+        myprocess.Dispose()
     End Sub
 End Class
 
