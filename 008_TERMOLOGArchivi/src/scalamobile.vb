@@ -90,7 +90,7 @@ Public Class ScalaMobile
         Dim sc As StreamReader
         Dim xmlr As XmlTextReader
 
-        nomefileXML = Path.GetTempFileName & ".xml"
+        nomefileXML = Path.GetTempFileName
         wr = New XmlTextWriter(nomefileXML, Nothing)
 
         'SCRIVO L'OGGETTO IN XML 
@@ -101,6 +101,7 @@ Public Class ScalaMobile
         Dim scala As New ScalaMobile
         sc = New StreamReader(nomefileXML)
         xmlr = New XmlTextReader(sc)
+        xmlr.MoveToContent()
         scala.ReadXml(xmlr)
         xmlr.Close()
         sc.Close()

@@ -423,6 +423,7 @@ Namespace Global.TERMOLOG.Archivi
                 Case "3.1.2.2" : Return 0.45
                 Case "3.1.2.3" : Return 0.45
                 Case "3.1.2.4" : Return 0.45
+                Case "3.1.2.5" : Return 0.45
 
                 Case "3.2.1.1" : Return 0.45
                 Case "3.2.1.2" : Return 0.45
@@ -814,7 +815,7 @@ Namespace Global.TERMOLOG.Archivi
             ' then holds constructor defaults for the fields that did not arrive.
             On Error Resume Next
 
-            Dim filename As String = System.IO.Path.GetTempFileName & ".xml"
+            Dim filename As String = System.IO.Path.GetTempFileName
 
             Dim XmlTw As XmlTextWriter = New XmlTextWriter(filename, Nothing)
 
@@ -827,6 +828,7 @@ Namespace Global.TERMOLOG.Archivi
 
             Dim r As System.IO.StreamReader = New System.IO.StreamReader(filename)
             Dim XmlTr As XmlTextReader = New XmlTextReader(r)
+            XmlTr.MoveToContent()
 
             t.ReadXml(XmlTr)
             XmlTr.Close()
