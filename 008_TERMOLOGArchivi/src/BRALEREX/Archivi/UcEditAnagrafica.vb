@@ -515,6 +515,7 @@ Partial Public Class UcEditAnagrafica
             Dim ms As New System.IO.MemoryStream
             ' The picture is always stored as JPEG, whatever the format of the source file.
             immagine.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
+            immagine.Dispose()
             anagrafica.Immagine = ms.ToArray()
             mostraMiniatura(anagrafica.Immagine)
             Modificato = True
