@@ -199,10 +199,11 @@ Namespace Global.TERMOLOG.Archivi
         Dim RendElH As Double
         Dim RendElL As Double
         Dim indice As Integer = -1
+        Dim CurvaLDaCalcolare As Boolean = COGEcorrente.TL = 0 And COGEcorrente.ThetaFumi > 0
         For m As Integer = 0 To COGEcorrente.CurvaH.GetUpperBound(0)
-            ' TL is set to 35 on the first pass. After that the condition is false, so this block
-            ' runs only for m = 0 and only while TL is still 0 on entry.
-            If COGEcorrente.TL = 0 And COGEcorrente.ThetaFumi > 0 Then
+            ' TL is set to 35 here. The condition is taken before the loop, so this block runs
+            ' for every row, and only while TL is still 0 on entry.
+            If CurvaLDaCalcolare Then
                 COGEcorrente.TL = 35
                 COGEcorrente.CurvaL(m) = COGEcorrente.CurvaH(m)
                 If COGEcorrente.InstallazioneEsterna Then COGEcorrente.CurvaL(m) = COGEcorrente.CurvaL(m) - 1
@@ -212,9 +213,7 @@ Namespace Global.TERMOLOG.Archivi
                     Case Is < 12
                         If COGEcorrente.thetafdes >= 30 And COGEcorrente.thetafdes <= 40 Then
                             Correzione = 7 + 4 * (COGEcorrente.thetafdes - 30) / -10
-                            Continue For
-                        End If
-                        If COGEcorrente.thetafdes >= 40 And COGEcorrente.thetafdes <= 50 Then
+                        ElseIf COGEcorrente.thetafdes >= 40 And COGEcorrente.thetafdes <= 50 Then
                             Correzione = 3 + 2 * (COGEcorrente.thetafdes - 40) / -10
                         Else
                             Correzione = 0
@@ -222,9 +221,7 @@ Namespace Global.TERMOLOG.Archivi
                     Case 12 To 24
                         If COGEcorrente.thetafdes >= 30 And COGEcorrente.thetafdes <= 40 Then
                             Correzione = 4 + 2 * (COGEcorrente.thetafdes - 30) / -10
-                            Continue For
-                        End If
-                        If COGEcorrente.thetafdes >= 40 And COGEcorrente.thetafdes <= 50 Then
+                        ElseIf COGEcorrente.thetafdes >= 40 And COGEcorrente.thetafdes <= 50 Then
                             Correzione = 2 + 1 * (COGEcorrente.thetafdes - 40) / -10
                         Else
                             Correzione = 0
@@ -232,9 +229,7 @@ Namespace Global.TERMOLOG.Archivi
                     Case 24 To 36
                         If COGEcorrente.thetafdes >= 30 And COGEcorrente.thetafdes <= 40 Then
                             Correzione = 2 + 1 * (COGEcorrente.thetafdes - 30) / -10
-                            Continue For
-                        End If
-                        If COGEcorrente.thetafdes >= 40 And COGEcorrente.thetafdes <= 50 Then
+                        ElseIf COGEcorrente.thetafdes >= 40 And COGEcorrente.thetafdes <= 50 Then
                             Correzione = 1 + 1 * (COGEcorrente.thetafdes - 40) / -10
                         Else
                             Correzione = 0
@@ -268,9 +263,9 @@ Namespace Global.TERMOLOG.Archivi
             vettFi_el(m) = Fi_ter_CG_in * vettFi_el(m) / vettRendTer(m)
             ' Row m stands for load (m + 1)/10. outFC_term(mese) must be set before this call; a
             ' factor above the last row leaves indice at −1.
-            If vettFC(m) >= COGEcorrente.outFC_term(mese) Then
+            If indice = -1 AndAlso vettFC(m) >= COGEcorrente.outFC_term(mese) Then
                 indice = m
-                Exit For
+                If Not CurvaLDaCalcolare Then Exit For
             End If
         Next
         If indice = -1 Then
@@ -278,8 +273,8 @@ Namespace Global.TERMOLOG.Archivi
             Fi_el_CG_out = 0
             Return 0
         Else
-            Fi_p_CG_in = vettFi_p(indice) + (vettFi_p(indice) - vettFi_p(indice)) * (COGEcorrente.outFC_term(mese) - vettFC(indice)) / 0.1
-            Fi_el_CG_out = vettFi_el(indice) + (vettFi_el(indice) - vettFi_el(indice)) * (COGEcorrente.outFC_term(mese) - vettFC(indice)) / 0.1
+            Fi_p_CG_in = vettFi_p(indice) + (vettFi_p(indice) - vettFi_p(Math.Max(indice - 1, 0))) * (COGEcorrente.outFC_term(mese) - vettFC(indice)) / 0.1
+            Fi_el_CG_out = vettFi_el(indice) + (vettFi_el(indice) - vettFi_el(Math.Max(indice - 1, 0))) * (COGEcorrente.outFC_term(mese) - vettFC(indice)) / 0.1
             If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Fi_ter_CG_in: " & Fi_ter_CG_in)
             If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Fi_p_CG_in: " & Fi_p_CG_in)
             If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Fi_el_CG_out: " & Fi_el_CG_out)
@@ -448,8 +443,9 @@ Namespace Global.TERMOLOG.Archivi
                     HoErroreBetaEccessivo = True
                 End If
                 COGEcorrente.outX_H_W_CG(mese) = -1
+            Else
+                COGEcorrente.outX_H_W_CG(mese) = X_CG_max
             End If
-            COGEcorrente.outX_H_W_CG(mese) = X_CG_max
         Else
 
             If X_CG_min = -2 Or X_CG_max = -2 Then
@@ -681,25 +677,26 @@ Namespace Global.TERMOLOG.Archivi
         Dim FattoreAux As Double
         Dim i As Integer
         Dim conta As Integer = 0
-        Dim Fcorrter As Double = 1
-        Dim Fcorrel As Double = 1
-        Dim Fcorrp As Double = 1
 
-        Dim FC_timeStep As Double = 0
+        Dim FC_timeStep(Cogeneratori.Count - 1) As Double
 
-        Dim Q_ter_out_acc As Double
-        Dim Q_el_out_acc As Double
-        Dim Q_p_in_acc As Double
         Dim Q_cgaux_el_acc As Double
         Dim diff_Fi_in_acc As Double
+        Dim Q_ter_out_acc_u(Cogeneratori.Count - 1) As Double
+        Dim Q_el_out_acc_u(Cogeneratori.Count - 1) As Double
+        Dim Q_p_in_acc_u(Cogeneratori.Count - 1) As Double
 
         COGEcorrente = Cogeneratori(0)
         For i = 0 To 23
             Fi_in = CalcolaFi_d_in(i, Q_H_d_in_rimanente(mese), Q_W_d_in_rimanente(mese), QHR_ass_in_mese, QCG_aux_lrh_mese)
             If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Fi_in: " & Fi_in)
-            ' COGEcorrente is not changed inside this loop, so every pass uses the data of
-            ' Cogeneratori(0).
+            ' COGEcorrente is set to each unit in turn, so every pass uses the data of that
+            ' unit.
             For j = 0 To Cogeneratori.Count - 1
+                COGEcorrente = Cogeneratori(j)
+                Dim Fcorrter As Double = 1
+                Dim Fcorrel As Double = 1
+                Dim Fcorrp As Double = 1
                 If Fi_in > COGEcorrente.Fi_CG_ter_out_nom Then
                     Fi_ter_CG_out = COGEcorrente.Fi_CG_ter_out_nom
                 Else
@@ -710,8 +707,8 @@ Namespace Global.TERMOLOG.Archivi
                 If i = 0 Then
                     ' At hour 0 the previous-hour load factor is taken from hour 23, treating the
                     ' day as cyclic.
-                    FC_timeStep = CalcolaFi_d_in(23, Q_H_d_in_rimanente(mese), Q_W_d_in_rimanente(mese), QHR_ass_in_mese, QCG_aux_lrh_mese) / COGEcorrente.Fi_CG_ter_out_nom
-                    If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("FC_old: " & FC_timeStep)
+                    FC_timeStep(j) = CalcolaFi_d_in(23, Q_H_d_in_rimanente(mese), Q_W_d_in_rimanente(mese), QHR_ass_in_mese, QCG_aux_lrh_mese) / COGEcorrente.Fi_CG_ter_out_nom
+                    If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("FC_old: " & FC_timeStep(j))
                 End If
                 ' Not clamped here. A value above 1 falls to the last branch, which sets it to 1.
                 COGEcorrente.outFC_term(mese) = Fi_in / COGEcorrente.Fi_CG_ter_out_nom
@@ -754,7 +751,8 @@ Namespace Global.TERMOLOG.Archivi
                 End If
 
                 If COGEcorrente.TipoMotore = clSingoloCogeneratore.E_TipoMotore.Stirling Then
-                    calcola_Fcorr(COGEcorrente.outFC_term(mese), FC_timeStep, Fcorrter, Fcorrel, Fcorrp)
+                    calcola_Fcorr(COGEcorrente.outFC_term(mese), FC_timeStep(j), Fcorrter, Fcorrel, Fcorrp)
+                    FC_timeStep(j) = COGEcorrente.outFC_term(mese)
                 End If
 
                 If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Fi_ter_CG_out: " & Fi_ter_CG_out)
@@ -786,24 +784,29 @@ Namespace Global.TERMOLOG.Archivi
             Next
         Next
 
-        Dim aq As Double = (COGEcorrente.eta_ter / 0.9) / ((COGEcorrente.eta_el / 0.413) + (COGEcorrente.eta_ter / 0.9))
-        COGEcorrente.outQ_CG_p_in_th(mese) = COGEcorrente.outQ_CG_p_in(mese) * aq
-        COGEcorrente.outQ_CG_p_in_el(mese) = COGEcorrente.outQ_CG_p_in(mese) * (1 - aq)
+        For Each cg As clSingoloCogeneratore In Cogeneratori
+            Dim aq As Double = (cg.eta_ter / 0.9) / ((cg.eta_el / 0.413) + (cg.eta_ter / 0.9))
+            cg.outQ_CG_p_in_th(mese) = cg.outQ_CG_p_in(mese) * aq
+            cg.outQ_CG_p_in_el(mese) = cg.outQ_CG_p_in(mese) * (1 - aq)
+        Next
+        COGEcorrente = Cogeneratori(0)
 
         If COGEcorrente.TipoAccumulo = clSingoloCogeneratore.E_TipoAccumulo.Assente Then
             Return 1
         Else
             ' With storage, the hourly results above are kept aside. The month is then recomputed
             ' as steady operation at average load, and the two are blended below by alfa.
-            Q_ter_out_acc = COGEcorrente.outQ_CG_ter_out(mese)
-            Q_el_out_acc = COGEcorrente.outQ_CG_el_out(mese)
-            Q_p_in_acc = COGEcorrente.outQ_CG_p_in(mese)
+            For k As Integer = 0 To Cogeneratori.Count - 1
+                Q_ter_out_acc_u(k) = Cogeneratori(k).outQ_CG_ter_out(mese)
+                Q_el_out_acc_u(k) = Cogeneratori(k).outQ_CG_el_out(mese)
+                Q_p_in_acc_u(k) = Cogeneratori(k).outQ_CG_p_in(mese)
+                Cogeneratori(k).outQ_CG_ter_out(mese) = 0
+                Cogeneratori(k).outQ_CG_el_out(mese) = 0
+                Cogeneratori(k).outQ_CG_p_in(mese) = 0
+            Next
             Q_cgaux_el_acc = Q_CG_aux_el_mese
             diff_Fi_in_acc = diff_Fi_in
 
-            COGEcorrente.outQ_CG_ter_out(mese) = 0
-            COGEcorrente.outQ_CG_el_out(mese) = 0
-            COGEcorrente.outQ_CG_p_in(mese) = 0
             Q_CG_aux_el_mese = 0
             diff_Fi_in = 0
 
@@ -893,9 +896,9 @@ Namespace Global.TERMOLOG.Archivi
                     Else
 
                         If COGEcorrente.TipoCurvePrestazionali = clSingoloCogeneratore.E_TipoCurvePrestazionali.Normalizzate Then
-                            Esito = CalcolaFC_el_NORMALIZZATA_Fi_el_CG_out_fi_p_CG_in(Fi_ter_CG_out, Fi_el_CG_out, Fi_p_CG_in)
+                            Esito = CalcolaFC_el_NORMALIZZATA_Fi_el_CG_out_fi_p_CG_in(COGEcorrente.Fi_CG_ter_out_nom * COGEcorrente.FC_min, Fi_el_CG_out, Fi_p_CG_in)
                         Else
-                            Esito = CalcolaFC_el_CARICO_VARIABILE_Fi_el_CG_out_fi_p_CG_in(Fi_ter_CG_out, Fi_el_CG_out, Fi_p_CG_in)
+                            Esito = CalcolaFC_el_CARICO_VARIABILE_Fi_el_CG_out_fi_p_CG_in(COGEcorrente.Fi_CG_ter_out_nom * COGEcorrente.FC_min, Fi_el_CG_out, Fi_p_CG_in)
                         End If
 
                         If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Fi_ter_CG_out: " & Fi_ter_CG_out)
@@ -910,6 +913,7 @@ Namespace Global.TERMOLOG.Archivi
                         FattoreAux = 0.005 * ((COGEcorrente.Fi_CG_ter_out_nom * COGEcorrente.FC_min / Fi_in) - 1)
                         COGEcorrente.outQ_CG_p_in(mese) += ((Fi_in * GiorniMese(mese) * 24) * (1 + FattoreAux) * Fi_p_CG_in / (COGEcorrente.Fi_CG_ter_out_nom * COGEcorrente.FC_min))
                         COGEcorrente.outQ_CG_el_out(mese) += (Fi_in * GiorniMese(mese) * 24) * Fi_el_CG_out / (COGEcorrente.Fi_CG_ter_out_nom * COGEcorrente.FC_min)
+                        Exit For
 
                     End If
                 Next
@@ -923,9 +927,11 @@ Namespace Global.TERMOLOG.Archivi
             Else
                 ' Example: alfa 0.4, hourly 1000 kWh and steady 1200 kWh give 0.6 × 1000 + 0.4 ×
                 ' 1200 = 1080 kWh.
-                COGEcorrente.outQ_CG_ter_out(mese) = (1 - alfa(mese)) * Q_ter_out_acc + alfa(mese) * COGEcorrente.outQ_CG_ter_out(mese)
-                COGEcorrente.outQ_CG_p_in(mese) = (1 - alfa(mese)) * Q_p_in_acc + alfa(mese) * COGEcorrente.outQ_CG_p_in(mese)
-                COGEcorrente.outQ_CG_el_out(mese) = (1 - alfa(mese)) * Q_el_out_acc + alfa(mese) * COGEcorrente.outQ_CG_el_out(mese)
+                For k As Integer = 0 To Cogeneratori.Count - 1
+                    Cogeneratori(k).outQ_CG_ter_out(mese) = (1 - alfa(mese)) * Q_ter_out_acc_u(k) + alfa(mese) * Cogeneratori(k).outQ_CG_ter_out(mese)
+                    Cogeneratori(k).outQ_CG_p_in(mese) = (1 - alfa(mese)) * Q_p_in_acc_u(k) + alfa(mese) * Cogeneratori(k).outQ_CG_p_in(mese)
+                    Cogeneratori(k).outQ_CG_el_out(mese) = (1 - alfa(mese)) * Q_el_out_acc_u(k) + alfa(mese) * Cogeneratori(k).outQ_CG_el_out(mese)
+                Next
             End If
 
         End If
@@ -936,7 +942,7 @@ Namespace Global.TERMOLOG.Archivi
     ''' in tenths and columns the previous hour's. Example: FCh = 0.45 gives riga 4 with a weight of
     ''' 0.5 toward row 5. Both factors must be ≥ 0, or Int gives index −1.
     ''' </summary>
-    Public Sub calcola_Fcorr(FCh As Double, FCh_1 As Double, ByRef Fcorr_ter As Double, Fcorr_el As Double, Fcorr_p As Double)
+    Public Sub calcola_Fcorr(FCh As Double, FCh_1 As Double, ByRef Fcorr_ter As Double, ByRef Fcorr_el As Double, ByRef Fcorr_p As Double)
         Dim Tabella_Macchina_Micro_TER_FC_10_FCh_1_FC_10(,) As Double = {
             {1, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1}, _
             {1.039, 1, 1, 1, 1, 1, 1, 1, 1, 1, 1}, _
