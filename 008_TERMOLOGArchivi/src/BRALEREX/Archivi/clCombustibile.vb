@@ -640,11 +640,11 @@ Public Class clCombustibile
 
 
         Dim correctlyOpened As Boolean
+        If nome = "" Then Return -1
         ' A connection obtained here is owned by this method and closed in Finally. A connection
         ' passed in by the caller is left open.
         If connection Is Nothing Then connection = clHelperDBSqlCE.getConnection : correctlyOpened = True
 
-        If nome = "" Then Return -1
         If connection Is Nothing Then Return -1
         ' State 0 is ConnectionState.Closed. A closed connection supplied by the caller is not
         ' reopened, and the method returns -1.
@@ -725,9 +725,9 @@ Public Class clCombustibile
         ' keep whatever they held before.
         Me.Id = 0
         Dim correctlyOpened As Boolean
+        If _id = 0 Then Return 0
         If connection Is Nothing Then connection = clHelperDBSqlCE.getConnection : correctlyOpened = True
 
-        If _id = 0 Then Return 0
         If connection Is Nothing Then Return 0
         If connection.State = 0 Then Return 0
         If connection.State = ConnectionState.Broken Then Return 0
@@ -769,9 +769,9 @@ Public Class clCombustibile
         ' 0. Other properties keep their previous values.
         Me.Id = 0
         Dim correctlyOpened As Boolean
+        If _nome = "" Then Return 0
         If connection Is Nothing Then connection = clHelperDBSqlCE.getConnection : correctlyOpened = True
 
-        If _nome = "" Then Return 0
         If connection Is Nothing Then Return 0
         If connection.State = 0 Then Return 0
         If connection.State = ConnectionState.Broken Then Return 0
@@ -845,6 +845,7 @@ Public Class clCombustibile
         If Not IsDBNull(tabella.Item("programma")) Then Me.Programma = CType(tabella.Item("programma"), String)
         If Not IsDBNull(tabella.Item("Autore")) Then Me.Autore = CType(tabella.Item("Autore"), String)
         If Not IsDBNull(tabella.Item("RicavatoDa")) Then Me.RicavatoDa = CType(tabella.Item("RicavatoDa"), String)
+        If Not IsDBNull(tabella.Item("Bloccato")) Then Me.Bloccato = CType(tabella.Item("Bloccato"), Boolean)
         ' Cloud and Sync are reset to False on NULL. Other fields keep their previous value when
         ' the column is NULL.
         If Not IsDBNull(tabella.Item("Cloud")) Then Me.Cloud = CType(tabella.Item("Cloud"), Boolean) Else Me.Cloud = False
@@ -984,6 +985,7 @@ Public Class clCombustibile
                     ' between would change it.
                     cmd.CommandText = "SELECT @@IDENTITY"
                     result = CInt(cmd.ExecuteScalar())
+                    Me.Id = result
 
                 End If
 
