@@ -145,7 +145,7 @@ Public Class ctrAlberoUI
                 ' Lighting is shown only when IsDet returns False.
                 If DetTRA = False Then
                     If ClGlobal.prog.EdificioNonDotatoDiImpianto_ILL_2013 = False Then impianto &= IIf(.illuminazioneZona = True, "{0}L*", "{0}L")
-                    If DetTRA = True AndAlso ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 = False Then impianto += "{0}T"
+                    If ClGlobal.prog.EdificioNonDotatoDiImpianto_TRA_2013 = False Then impianto += "{0}T"
                 End If
 
                 impianto += "]"
