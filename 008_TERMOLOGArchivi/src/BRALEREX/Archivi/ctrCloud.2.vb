@@ -264,6 +264,11 @@ Partial Public Class ctrCloud
                 ' arguments.
                 _ws.Gruppi_GetElencoPartecipanti(pUserName, pPwd, idGruppo, lista, listaAttivi, bGest)
                 _ws.Gruppi_Stat(pUserName, pPwd, idGruppo, num_Partecipanti, num_Elementi, num_ElementiMiei)
+                If Err.Number <> 0 Then
+                    e.Node.Nodes.Add(New Node(""))
+                    e.Cancel = True
+                    Exit Sub
+                End If
                 ' The first child is a statistics row: participant count in the main cell, then
                 ' element counts in cells 1 and 2. Participant nodes follow it.
                 Dim t As Node = New Node
@@ -318,12 +323,13 @@ Partial Public Class ctrCloud
         On Error Resume Next
         ' Checks changed from code do not reach the web service.
         If e.Action = DevComponents.AdvTree.eTreeAction.Code Then Exit Sub
-        ' The group id is the name of the selected node's parent.
-        Dim idGruppo As String = AdvTreeGruppi.SelectedNode.Parent.Name
+        ' The group id is the name of the checked node's parent.
+        Dim idGruppo As String = e.Cell.Parent.Parent.Name
         Dim bFuoriLista As Boolean = e.Cell.Checked
         ' The participant text goes through clWS.Crittografa before being sent with the new
         ' checked state.
         _ws.Gruppi_SetPartecipanteOnOff(pUserName, pPwd, idGruppo, WebServiceRalvaLin.clWS.Crittografa(e.Cell.Text), e.Cell.Checked)
+        If Err.Number <> 0 Then e.Cell.Parent.SetChecked(Not bFuoriLista, DevComponents.AdvTree.eTreeAction.Code)
     End Sub
 
     Private Sub ButtonX5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonX5.Click
