@@ -225,7 +225,7 @@ Partial Class ctrCondominio
         Me.txtComune.Font = New System.Drawing.Font("Segoe UI", 10.0!)
         Me.txtComune.ForeColor = System.Drawing.Color.Black
         Me.txtComune.Location = New System.Drawing.Point(17, 102)
-        Me.txtComune.MaxLength = 3
+        Me.txtComune.MaxLength = 32767
         Me.txtComune.Name = "txtComune"
         Me.txtComune.PreventEnterBeep = True
         Me.txtComune.Size = New System.Drawing.Size(421, 25)
