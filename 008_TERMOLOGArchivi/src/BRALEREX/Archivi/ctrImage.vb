@@ -56,11 +56,12 @@ Public Class ctrImage
                     Dim NewNome As String = Path.Combine(CartellaImmagine, Path.GetFileName(Me.pNomeImmagine))
                     ' Case-insensitive, so a file already in the image folder is not copied onto
                     ' itself.
+                    Err.Clear()
                     If Me.pNomeImmagine.ToLower <> NewNome.ToLower Then
                         FileCopy(Me.pNomeImmagine, NewNome)
                     End If
                     '  Forzo il nome dell'immagine in locale che è alla cartella immagini
-                    pNomeImmagine = NewNome
+                    If Err.Number = 0 Then pNomeImmagine = NewNome
 
                 End If
             End If
@@ -182,8 +183,10 @@ Public Class ctrImage
             Dim immagine As String = e.Data.GetData(DataFormats.Text)
             If immagine <> "" Then
 
-                If immagine.ToLower.Contains("http://") Then
-                    My.Computer.Network.DownloadFile(immagine, Path.Combine(Me.CartellaImmagine, Path.GetFileName(immagine)))
+                If immagine.ToLower.Contains("http://") OrElse immagine.ToLower.Contains("https://") Then
+                    Dim scaricata As String = Path.Combine(Me.CartellaImmagine, Path.GetFileName(immagine))
+                    My.Computer.Network.DownloadFile(immagine, scaricata)
+                    If File.Exists(scaricata) Then Me.NomeImmagine = scaricata
                 Else
                     MsgBox(My.Resources.Rilasci_qui_un_immagine, MsgBoxStyle.Information, My.Resources.Attenzione)
                 End If

@@ -155,12 +155,15 @@ Public Class ctrImmagine
             Dim indirizzo As String = e.Data.GetData(DataFormats.Text)
             If indirizzo = "" Then Exit Sub
 
-            ' Only http addresses are downloaded, into CartellaImmagine under the last part of the
-            ' address. The preview is not changed.
-            If indirizzo.ToLower.Contains("http://") Then
-                My.Computer.Network.DownloadFile(indirizzo, _
-                             Path.Combine(CartellaImmagine, _
-                              Path.GetFileName(indirizzo)))
+            ' Web addresses are downloaded into CartellaImmagine under the last part of the
+            ' address, and the downloaded file becomes the image.
+            If indirizzo.ToLower.Contains("http://") OrElse indirizzo.ToLower.Contains("https://") Then
+                Dim scaricata As String = Path.Combine(CartellaImmagine, Path.GetFileName(indirizzo))
+                My.Computer.Network.DownloadFile(indirizzo, scaricata)
+                If File.Exists(scaricata) Then
+                    NomeImmagine = scaricata
+                    pModificato = True
+                End If
                 Exit Sub
             End If
             MsgBox(My.Resources.Rilasci_qui_un_immagine, MsgBoxStyle.Information, My.Resources.Attenzione)
