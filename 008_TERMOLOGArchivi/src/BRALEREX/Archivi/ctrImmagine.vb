@@ -10,6 +10,7 @@ Public Class ctrImmagine
     Private pCartellaImmagine As String
     Private pModificato As Boolean
     Private pNomeImmagine As String
+    Private pCopertina As Image = My.Resources.copertina
 
     Public Property CartellaImmagine() As String
         Get
@@ -64,11 +65,11 @@ Public Class ctrImmagine
     End Sub
 
     ''' <summary>
-    ''' The placeholder set in New is also an image, so it gets encoded when nothing has been
+    ''' The placeholder is not encoded: an empty string is returned when nothing has been
     ''' chosen.
     ''' </summary>
     Public Function GetImagebase64() As String
-        If pctImmagine.Image Is Nothing Then Return ""
+        If pctImmagine.Image Is Nothing OrElse pctImmagine.Image Is pCopertina Then Return ""
         Return Immagini.EncodeImage(pctImmagine.Image)
     End Function
 
@@ -86,7 +87,9 @@ Public Class ctrImmagine
         If File.Exists(pNomeImmagine) Then
             Dim nuovonome As String = Path.Combine(CartellaImmagine, Path.GetFileName(pNomeImmagine))
             If pNomeImmagine.ToLower <> nuovonome.ToLower Then
+                Err.Clear()
                 FileCopy(pNomeImmagine, nuovonome)
+                If Err.Number <> 0 Then Exit Sub
             End If
             pNomeImmagine = nuovonome
         End If
@@ -122,7 +125,7 @@ Public Class ctrImmagine
     Private Sub Immagine_Anteprima(ByVal nome As String)
         On Error Resume Next
 
-        pctImmagine.Image = My.Resources.copertina
+        pctImmagine.Image = pCopertina
         pctImmagine.SizeMode = PictureBoxSizeMode.Zoom
         If File.Exists(nome) Then
             If nome.ToLower.EndsWith(".dxf") _
@@ -214,6 +217,7 @@ Public Class ctrImmagine
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             NomeImmagine = files(0)
+            pModificato = True
         End If
 
     End Sub
@@ -242,7 +246,7 @@ Public Class ctrImmagine
         InitializeComponent()
 
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata a InitializeComponent().
-        pctImmagine.Image = My.Resources.copertina
+        pctImmagine.Image = pCopertina
 
     End Sub
 
