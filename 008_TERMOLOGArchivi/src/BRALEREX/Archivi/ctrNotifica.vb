@@ -155,6 +155,9 @@ Public Class ctrNotifica
             If .Letta Then
                 lblCosa.Font = FontLettaCosa
                 lblData.Font = FontLettaData
+            Else
+                lblCosa.Font = clFont.FontBold(16)
+                lblData.Font = clFont.FontBold(14)
             End If
 
             LineHeader.ForeColor = .CosaToColor
