@@ -249,7 +249,11 @@ Public Class ctrSchedule
                                         Else
                                             ScheduleThetaC.AddPresenza(itDay - rowVal, itHour, ValChanged, False)
                                         End If
-                                        gridOccupancy(itDay, itHour).CellValue = ValChanged
+                                        If (frm.Heating AndAlso Math.Abs(ValChanged - (-999)) < 0.01) OrElse (Not frm.Heating AndAlso Math.Abs(ValChanged - 999) < 0.01) Then
+                                            gridOccupancy(itDay, itHour).Text = "OFF"
+                                        Else
+                                            gridOccupancy(itDay, itHour).CellValue = ValChanged
+                                        End If
                                         gridOccupancy(itDay, itHour).Tag = ValChanged
                                     End If
                                 End If
@@ -264,6 +268,7 @@ Public Class ctrSchedule
                     Me.gridOccupancy.EndUpdate()
                     Me.gridOccupancy.Refresh()
                 End If
+                frm.Dispose()
 
 
 
@@ -315,7 +320,7 @@ Public Class ctrSchedule
                                     val = gridOccupancy(itDay, itHour).CellValue
                                     If Math.Abs(val - oldVal) < 0.0001 Then
                                         If gridOccupancy(itDay, 0).Tag = colStart Then
-                                            ScheduleThetaV.AddPresenza(itDay - rowVal, itHour, ValChanged, False)
+                                            ScheduleThetaV.AddPresenza(itDay - rowVal, itHour, ValChanged, frm.Windows, False)
                                             gridOccupancy(itDay, itHour).CellValue = ValChanged
                                             gridOccupancy(itDay, itHour).Tag = ValChanged
                                         End If
@@ -332,6 +337,7 @@ Public Class ctrSchedule
                     Me.gridOccupancy.Refresh()
 
                 End If
+                frm.Dispose()
 
 
             Case E_SCHEDULE_NUMBER.G
@@ -389,7 +395,7 @@ Public Class ctrSchedule
                                     val = gridOccupancy(itDay, itHour).CellValue
                                     If Math.Abs(val - oldVal) < 0.0001 Then
                                         If gridOccupancy(itDay, 0).Tag = colStart Then
-                                            ScheduleThetaG.AddPresenza(itDay - rowVal, itHour, ValChanged, False)
+                                            ScheduleThetaG.AddPresenza(itDay - rowVal, itHour, ValChanged, frm.internalGain, False)
                                             gridOccupancy(itDay, itHour).CellValue = ValChanged
                                             gridOccupancy(itDay, itHour).Tag = ValChanged
                                             ScheduleThetaG.settaPresente(itDay - rowVal, itHour, frm.chkPresenza.Checked)
@@ -413,6 +419,7 @@ Public Class ctrSchedule
 
 
                 End If
+                frm.Dispose()
 
             Case E_SCHEDULE_NUMBER.M
 
@@ -478,6 +485,7 @@ Public Class ctrSchedule
 
 
                 End If
+                frm.Dispose()
 
             Case E_SCHEDULE_NUMBER.T
 
@@ -530,7 +538,7 @@ Public Class ctrSchedule
                         Dim cellvalue As Double
                         For itDay = 1 To gridOccupancy.RowCount
                             For itHour = 1 To gridOccupancy.ColCount
-                                If IsNumeric(gridOccupancy(itDay, itHour).Text) Then
+                                If IsNumeric(gridOccupancy(itDay, itHour).Text) OrElse gridOccupancy(itDay, itHour).Text = "EXT" Then
                                     If gridOccupancy(itDay, itHour).Text = "EXT" Then
                                         cellvalue = 999
                                     Else
@@ -561,12 +569,13 @@ Public Class ctrSchedule
 
 
                 End If
+                frm.Dispose()
 
         End Select
 
         GraficiAggiorna()
 
-        Modificato = True
+        If enteredFirstCell Then Modificato = True
 
     End Sub
 
