@@ -367,7 +367,7 @@ Public Class ctrSchedulingAnno
                         Dim d22C As Integer = n.Right
                         For CC = d22R To d22C
                             If RR <> 0 AndAlso CC <> 0 Then
-                                If ((gridAnno(RR, CC).Tag Is Nothing) OrElse (gridAnno(RR, CC).Tag.ToString <> "")) AndAlso gridAnno(RR, CC).Text <> "" Then
+                                If (gridAnno(RR, CC).Tag IsNot Nothing) AndAlso (gridAnno(RR, CC).Tag.ToString <> "") AndAlso gridAnno(RR, CC).Text <> "" Then
                                     If listaguid.ContainsKey(gridAnno(RR, CC).Tag) Then
                                         gridAnno(RR, CC).Tag = listaguid(gridAnno(RR, CC).Tag)
                                         s1.Al = fromRCtoDate(RR, CC)
@@ -729,7 +729,7 @@ Public Class ctrSchedulingAnno
             listar.Add(IIf(r1 = 1, 3, r1 + 2))
             listac.Add(c1)
             Dim dt As String = String.Format("1/{0}/{1}", cont.Month.ToString, cont.Year.ToString)
-            Dim d As Date = CType(dt, Date)
+            Dim d As Date = New Date(cont.Year, cont.Month, 1)
             listad.Add(d.DayOfWeek - 1)
             If listad(listad.Count - 1) < 0 Then
                 listad(listad.Count - 1) = 6
@@ -794,8 +794,8 @@ Public Class ctrSchedulingAnno
     Private Sub InitForm()
         On Error Resume Next
         PanelNoSchedule.Dock = DockStyle.Fill
-        inizio = CType("1/1/2015", Date)
-        fine = CType("31/12/2015", Date)
+        inizio = New Date(2015, 1, 1)
+        fine = New Date(2015, 12, 31)
         Griglia.initGriglia(gridAnno, Me.BackColor, New BrushInfo(System.Drawing.Color.FromArgb(CType(CType(213, Byte), Integer), CType(CType(220, Byte), Integer), CType(CType(226, Byte), Integer))))
         gridAnno.GridVisualStyles = CType(4, Syncfusion.Windows.Forms.GridVisualStyles)
         gridAnno.Font = New System.Drawing.Font("Segoe UI", 8.0!, FontStyle.Regular)
@@ -860,7 +860,7 @@ Public Class ctrSchedulingAnno
             listar.Add(IIf(r1 = 1, 3, r1 + 2))
             listac.Add(c1)
             Dim dt As String = String.Format("1/{0}/{1}", cont.Month.ToString, cont.Year.ToString)
-            Dim d As Date = CType(dt, Date)
+            Dim d As Date = New Date(cont.Year, cont.Month, 1)
             ' listad holds the weekday of the month's 1st as Monday 0 through Sunday 6; Sunday's
             ' -1 becomes 6.
             listad.Add(d.DayOfWeek - 1)
@@ -1030,6 +1030,7 @@ Public Class ctrSchedulingAnno
             pModoCopia = False
             pModoCopiaParziale = False
             coloreCopia = Nothing
+            mantieniColore = False
         End If
 
         ListaClic.Clear()
