@@ -148,12 +148,11 @@ Public Class ctrSchedulingZone
                         schedulings.Add(CtrScheduling1.Scheduling(i))
                     End If
                 Else
-                    ' A room schedule is dropped only when both its zone GUID and its room GUID
-                    ' are missing.
-                    If locali.ContainsKey(CtrScheduling1.Scheduling(i).GUIDZONA) = False Then
-                        If locali.ContainsKey(CtrScheduling1.Scheduling(i).GUIDLOCALE) = False Then
-                            schedulings.Add(CtrScheduling1.Scheduling(i))
-                        End If
+                    ' A room schedule is dropped when either its zone GUID or its room GUID
+                    ' is missing.
+                    If locali.ContainsKey(CtrScheduling1.Scheduling(i).GUIDZONA) = False OrElse _
+                       locali.ContainsKey(CtrScheduling1.Scheduling(i).GUIDLOCALE) = False Then
+                        schedulings.Add(CtrScheduling1.Scheduling(i))
                     End If
                 End If
             End If
