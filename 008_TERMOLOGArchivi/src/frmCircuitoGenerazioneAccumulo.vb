@@ -268,6 +268,12 @@ Public Class frmCircuitoGenerazioneAccumulo
 
     End If
 
+    If Not IsNumeric(txtWauxGS.Text) Then
+      MsgBox("Valore non valido per la potenza ausiliaria.", vbInformation, My.Resources.Attenzione)
+      txtWauxGS.Focus()
+      Exit Sub
+    End If
+
     ' Registra runs only after the checks above pass.
     Registra()
 

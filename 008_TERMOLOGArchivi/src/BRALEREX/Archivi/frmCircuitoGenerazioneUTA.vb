@@ -76,6 +76,11 @@ Public Class frmCircuitoGenerazioneUTA
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
+        If Not IsNumeric(txtWauxGU.Text) Then
+            MsgBox("Valore non valido per la potenza ausiliaria.", vbInformation, My.Resources.Resources.Attenzione)
+            txtWauxGU.Focus()
+            Exit Sub
+        End If
         Registra()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
