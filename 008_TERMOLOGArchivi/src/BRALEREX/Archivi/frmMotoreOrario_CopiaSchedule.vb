@@ -123,6 +123,7 @@ Public Class frmMotoreOrario_CopiaSchedule
         'inserisco i locali
         For i = 1 To prog.IstanzaProprieta.gb_numZone
             With prog.IstanzaProprieta.gb_Zone(i)
+                ListViewZone.Groups.Add(.GUIDZona, .Nome)
                 'ciclo sui locali della zona
                 For z = 1 To .numLoc
                     ' The source room is never offered as a target.
