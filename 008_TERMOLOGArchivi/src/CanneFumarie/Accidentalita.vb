@@ -187,9 +187,9 @@ Public Class Accidentalita
             Case E_ACCIDENTALITA.CURVA_90_SEG_4_Ad_5
                 Return 0.15
             Case E_ACCIDENTALITA.INNESTO_45
-                Return 1.2
-            Case E_ACCIDENTALITA.INNESTO_90
                 Return 0.35
+            Case E_ACCIDENTALITA.INNESTO_90
+                Return 1.2
             Case E_ACCIDENTALITA.ALLARGAMENTO_04
                 Return 0.33
             Case E_ACCIDENTALITA.ALLARGAMENTO_06
