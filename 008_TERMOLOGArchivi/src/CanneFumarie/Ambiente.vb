@@ -12,6 +12,7 @@ Namespace CanneFumarie
     ''' The project's general data and client. It is saved as a "DatiGenerali" element, the same
     ''' name DatiAmbiente uses, so the element name alone does not tell the two apart.
     ''' </summary>
+    <Serializable()>
     Public Class DatiGeneraliCanne
         Implements IXmlSerializable, ICloneable
         Private pNome As String
@@ -179,6 +180,7 @@ Namespace CanneFumarie
     ''' The ambient and installation conditions of the flue, plus the pressure losses that apply to
     ''' them. They are saved as a "DatiGenerali" element.
     ''' </summary>
+    <Serializable()>
     Public Class DatiAmbiente
         Implements IXmlSerializable, ICloneable
 
