@@ -8,6 +8,7 @@ Namespace CanneFumarie
 ''' One flue fitting: its type, its pressure-loss coefficient in Valore and how many of it there are
 ''' in Numero. Valore is not derived from Tipo here; callers set it, for example from ValoreZ.
 ''' </summary>
+<Serializable()>
 Public Class Accidentalita
     Implements ICloneable, IXmlSerializable
 

@@ -12,6 +12,7 @@ Namespace CanneFumarie
     ''' losses. It is saved as a "Canale" XML element and duplicated through an in-memory binary
     ''' round trip.
     ''' </summary>
+    <Serializable()>
     Public Class Canale
         Implements IXmlSerializable, ICloneable
         Private pNome As String
