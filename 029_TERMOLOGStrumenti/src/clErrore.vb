@@ -4,6 +4,7 @@ Imports System.Xml.Serialization
 ''' One problem found during a calculation. ReadXml and WriteXml use the same child elements in the
 ''' same order, so change both together.
 ''' </summary>
+<Serializable()>
 Public Class clErrore
     Implements IXmlSerializable
 

@@ -4,6 +4,7 @@ Imports System.Xml.Serialization
 ''' <summary>
 ''' The problems of one calculation run, kept in a temporary XML file.
 ''' </summary>
+<Serializable()>
 Public Class clGestioneProblematicheCalcolo : Inherits List(Of clErrore) : Implements IXmlSerializable
 
     Public Property StoCalcolandoConComuneTORINO As Boolean

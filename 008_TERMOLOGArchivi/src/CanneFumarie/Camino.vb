@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.Linq
 Imports System.Xml.Serialization
 Namespace CanneFumarie
+<Serializable()>
 Public Class Camino
     Implements IXmlSerializable, ICloneable
 

@@ -11,6 +11,7 @@ Namespace CanneFumarie
    ''' general and environment data. It is saved as one "CannaFumaria" XML element, whose child
    ''' order must be the same in ReadXml and WriteXml.
    ''' </summary>
+   <Serializable()>
    Public Class ProgettoCannaFumaria
       Implements System.Xml.Serialization.IXmlSerializable
       Implements System.ICloneable

@@ -9,6 +9,7 @@ Namespace Global.TERMOLOG.Archivi.CanneFumarie
 ''' Heating appliance data for flue sizing. It is serialised by hand as a single Generatore element,
 ''' and Clone copies it through that same XML.
 ''' </summary>
+<Serializable()>
 Public Class GeneratoreCanne
     Implements IXmlSerializable
     Implements ICloneable
