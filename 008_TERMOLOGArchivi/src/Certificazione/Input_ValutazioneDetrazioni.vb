@@ -664,7 +664,7 @@ Public Class Input_ValutazioneDetrazioni
         Autonomo = reader.GetAttribute("isAut")
         AutonomoW = reader.GetAttribute("isAutW")
         Classificazione = Val(reader.GetAttribute("dest"))
-        NuovaCostruzione = Val(reader.GetAttribute("nuova")) <> 0
+        NuovaCostruzione = reader.GetAttribute("nuova")
         Residenziale = reader.GetAttribute("isRes")
         IRPEF = reader.GetAttribute("isIrpef")
         IRES = reader.GetAttribute("isIres")
@@ -702,8 +702,8 @@ Public Class Input_ValutazioneDetrazioni
         QualitàInverno2 = Val(reader.GetAttribute("Qinv2"))
         QualitàEstate1 = Val(reader.GetAttribute("Qest1"))
         QualitàEstate2 = Val(reader.GetAttribute("Qest2"))
-        SuperficieFacciata = reader.GetAttribute("supfacc")
-        CostiFacciata = reader.GetAttribute("facc")
+        SuperficieFacciata = Val(reader.GetAttribute("supfacc"))
+        CostiFacciata = Val(reader.GetAttribute("facc"))
         ' All attributes must be read before this call, because it moves the reader past the
         ' DatiInput start tag.
         reader.ReadStartElement("DatiInput")
@@ -840,9 +840,9 @@ Public Class Input_ValutazioneDetrazioni
         writer.WriteAttributeString("supfacc", Str(CSng(SuperficieFacciata)))
         writer.WriteAttributeString("facc", Str(CSng(CostiFacciata)))
 
-        ' Keys are taken from CostiPerStruttura only, and the ZNR and Comune dictionaries are
+        ' Keys are taken from CostiPerStruttura, and the ZNR and Comune dictionaries are
         ' indexed with the same key, so they must contain each of them. Keys present only in the
-        ' Comune set are not written.
+        ' Comune set are written afterwards with the com child alone.
         If CostiPerStruttura.Count > 0 Then
             writer.WriteStartElement("perStruttura")
             For Each tip_str As Sostituzione.E_TIPO_STRUTTURAS In CostiPerStruttura.Keys
@@ -857,6 +857,16 @@ Public Class Input_ValutazioneDetrazioni
                 writer.WriteAttributeString("s", Str(SuperficiePerStrutturaZNR(tip_str)))
                 CostiPerStrutturaZNR(tip_str).WriteXml(writer)
                 writer.WriteEndElement()
+                writer.WriteStartElement("com")
+                writer.WriteAttributeString("s", Str(SuperficiePerStrutturaComune(tip_str)))
+                CostiPerStrutturaComune(tip_str).WriteXml(writer)
+                writer.WriteEndElement()
+                writer.WriteEndElement()
+            Next
+            For Each tip_str As Sostituzione.E_TIPO_STRUTTURAS In CostiPerStrutturaComune.Keys
+                If CostiPerStruttura.ContainsKey(tip_str) Then Continue For
+                writer.WriteStartElement("cs")
+                writer.WriteAttributeString("t", tip_str)
                 writer.WriteStartElement("com")
                 writer.WriteAttributeString("s", Str(SuperficiePerStrutturaComune(tip_str)))
                 CostiPerStrutturaComune(tip_str).WriteXml(writer)
@@ -889,6 +899,12 @@ Public Class Input_ValutazioneDetrazioni
         input.NrPertinenze = NrPertinenze
         input.Autonomo = Autonomo
         input.AutonomoW = AutonomoW
+        input.Classificazione = Classificazione
+        input.NuovaCostruzione = NuovaCostruzione
+        input.AreaNonMetanizzata = AreaNonMetanizzata
+        input.ComuneMontano = ComuneMontano
+        input.ComuneSoggettoAdInfrazione = ComuneSoggettoAdInfrazione
+        input.sostituzioneScaldaacquaconPDC = sostituzioneScaldaacquaconPDC
         input.Residenziale = Residenziale
         input.IRPEF = IRPEF
         input.IRES = IRES
