@@ -72,7 +72,7 @@ Public Class Output_ValutazioneEconomica
     Public ReadOnly Property TempoRitornoRaggiunto As Boolean
         Get
             ' Returns False when there are no cumulative flows or when TRatt lies beyond them.
-            If Me.FlussiCumulato Is Nothing OrElse Me.FlussiCumulato.Count < Me.TRatt Then Return False
+            If Me.FlussiCumulato Is Nothing OrElse Me.FlussiCumulato.Count <= Me.TRatt Then Return False
             Return (Me.FlussiCumulato(Me.TRatt) >= 0)
         End Get
     End Property
@@ -198,27 +198,29 @@ Public Class Output_ValutazioneEconomica
         res.Rr = Me.Rr
         ' Allocates new arrays, so the clone never shares per-year arrays with the source.
         res.SettaPeriodo(Me.Periodo)
-        ' Per-year values are copied only when both cost matrices exist. Otherwise the clone keeps
-        ' zeroed arrays.
+        ' The cost matrices are copied only when both exist. Otherwise the clone leaves them
+        ' unallocated.
         If Me.ValoriAttualizzati IsNot Nothing AndAlso Me.ValoriFinali IsNot Nothing Then
             ReDim res.ValoriAttualizzati(Me.Periodo, Me.ValoriAttualizzati.GetLength(1) - 1)
             ReDim res.ValoriFinali(Me.Periodo, Me.ValoriFinali.GetLength(1) - 1)
-            For i As Integer = 0 To Me.Periodo
-                res.Rd(i) = Me.Rd(i)
-                res.fpv(i) = Me.fpv(i)
-                res.a(i) = Me.a(i)
+        End If
+        For i As Integer = 0 To Me.Periodo
+            res.Rd(i) = Me.Rd(i)
+            res.fpv(i) = Me.fpv(i)
+            res.a(i) = Me.a(i)
+            If Me.ValoriAttualizzati IsNot Nothing AndAlso Me.ValoriFinali IsNot Nothing Then
                 For j As Integer = 0 To Me.ValoriAttualizzati.GetLength(1) - 1
                     res.ValoriAttualizzati(i, j) = Me.ValoriAttualizzati(i, j)
                     res.ValoriFinali(i, j) = Me.ValoriFinali(i, j)
                 Next
-                res.ValoreAttualeAnnuale(i) = Me.ValoreAttualeAnnuale(i)
-                res.EquivalenteAnnuale(i) = Me.EquivalenteAnnuale(i)
-                res.CostiAnnuali(i) = Me.CostiAnnuali(i)
-                res.Benifici(i) = Me.Benifici(i)
-                res.FlussiCassa(i) = Me.FlussiCassa(i)
-                res.FlussiCumulato(i) = Me.FlussiCumulato(i)
-            Next
-        End If
+            End If
+            res.ValoreAttualeAnnuale(i) = Me.ValoreAttualeAnnuale(i)
+            res.EquivalenteAnnuale(i) = Me.EquivalenteAnnuale(i)
+            res.CostiAnnuali(i) = Me.CostiAnnuali(i)
+            res.Benifici(i) = Me.Benifici(i)
+            res.FlussiCassa(i) = Me.FlussiCassa(i)
+            res.FlussiCumulato(i) = Me.FlussiCumulato(i)
+        Next
         res.ValoreFinale = Me.ValoreFinale
         res.IP = Me.IP
         res.TRatt = Me.TRatt
