@@ -629,10 +629,10 @@ Namespace Certificazione
                 ' loop below picks up.
                 If sost.Value.TipoStru = 2 Or sost.Value.TipoStru = 4 Then Continue For
 
-                Dim tipoTermolog As Precalcolata.E_TIPO_PRECALCOLATA
+                Dim tipoTermolog As Precalcolata.E_TIPO_PRECALCOLATA = Nothing
 
-                ' Code 7 skips the structure-type mapping. tipoTermolog is not assigned on this
-                ' path.
+                ' Code 7 skips the structure-type mapping. tipoTermolog keeps its default value on
+                ' this path.
                 If sost.Value.TipoStru = 7 Then
                     sost.Value.TipoStruttura = Certificazione.Sostituzione.E_TIPO_STRUTTURAS.E_STRU_VERSO_TERRENO
                     u.CategoriaStruttura = ULimiteStruttura.Enum_CategoriaStruttura.Pavimento
@@ -908,11 +908,14 @@ Namespace Certificazione
                     pEdificio.CentraliTermiche.Item(i).Stato = ""
                     pCentrale = pEdificio.CentraliTermiche.Item(i)
                 End If
+            Next
+
+            For i = 0 To pEdificio.CentraliTermiche.Count - 1
                 If pEdificio.CentraliTermiche.Item(i).GUID = GUIDCentraleNuova Then
                     pEdificio.CentraliTermiche.Item(i).Stato = "STATODIFATTO"
-                    ' pCentrale is only set when the replaced plant comes before the new one in
-                    ' CentraliTermiche, because the loop stops at the new plant. Otherwise the new
-                    ' plant keeps its own links and service and the old one is not deactivated.
+                    ' pCentrale is set by the loop above, wherever the replaced plant sits in
+                    ' CentraliTermiche. If it is not found, the new plant keeps its own links and
+                    ' service.
                     If pCentrale IsNot Nothing Then
                         pEdificio.CentraliTermiche.Item(i).boolUTA = pCentrale.boolUTA
                         pEdificio.CentraliTermiche.Item(i).CombinataHW_ConPrioritaW = pCentrale.CombinataHW_ConPrioritaW
@@ -928,6 +931,7 @@ Namespace Certificazione
             Next
 
             For i = 0 To pEdificio.Accumuli.Count - 1
+                Dim convertito As Boolean = False
                 With pEdificio.Accumuli.Item(i)
                     ' Storage in the generator state becomes a buffer in STATODIFATTO. Tag
                     ' remembers where it came from, and RimettoAPosto reads it back.
@@ -935,11 +939,13 @@ Namespace Certificazione
                         .Stato = "STATODIFATTO"
                         .Tag = STATOGeneratori
                         .Tipo = cl_Accumulo.E_TIPO.Puffer
+                        convertito = True
                     End If
                     If .Stato = STATOImpianto Then
                         .Stato = "STATODIFATTO"
                         .Tag = STATOImpianto
                         .Tipo = cl_Accumulo.E_TIPO.Centrale
+                        convertito = True
                     End If
                     ' Runs after the two conversions above, so a storage just turned into Puffer
                     ' or Centrale that still points at the replaced plant is switched off in the
@@ -947,7 +953,7 @@ Namespace Certificazione
                     If .Stato = "STATODIFATTO" AndAlso .GUIDCentrale = GUIDCentraleDaSostituire Then
                         If .Tipo = cl_Accumulo.E_TIPO.Centrale OrElse .Tipo = cl_Accumulo.E_TIPO.Puffer Then
                             .Stato = String.Empty
-                            .Tag = "STATODIFATTO"
+                            If Not convertito Then .Tag = "STATODIFATTO"
                         Else
                             .GUIDCentrale = GUIDCentraleNuova
                         End If
