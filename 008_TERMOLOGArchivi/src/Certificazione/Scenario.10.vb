@@ -98,16 +98,15 @@ Namespace Certificazione
 						Dim conSostituzioneValida As Boolean = Not sost.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PONTE _
 							And Not sost.TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA
 
-						' The flag is set on the first match, so only the first structure with
-						' interior insulation is counted here, and the average below covers at
-						' most that one value.
-						If (Not strutturaSostituita AndAlso sost.CappottoInterno) AndAlso conSostituzioneValida Then
+						' Every structure with interior insulation is counted here, and the average
+						' below covers all of them.
+						If sost.CappottoInterno AndAlso conSostituzioneValida Then
 							strutturaSostituita = True
 							variazioneSupUtileStruttureSostituite += sost.VariazioneSupUtile
 							numeroStruttureConVariazioneSU += 1
 						End If
 
-						If (Not pareteSostituita AndAlso sost.CambiaArea) AndAlso conSostituzioneValida Then
+						If sost.CambiaArea AndAlso conSostituzioneValida Then
 							pareteSostituita = True
 							areaParetiSostituite += sost.NuovaArea
 							numeroParetiSostituite += 1
@@ -393,6 +392,7 @@ Namespace Certificazione
 				Next
 
 				For Each ll In ClGlobal.edificio.listaLocali
+					lunghezzaDisperdente = 0 : sommaVariazioneUPesata = 0 : sommaSpessoriPesata = 0 : lunghezzaTotale = 0
 					For Each strutt In ClGlobal.edificio.dizionarioParetiPerLocale(ll.GUID)
 
 						' This is equivalent to DisperdeVersoEsterno OrElse DisperdeZNR OrElse
@@ -421,6 +421,7 @@ Namespace Certificazione
 					' This is the length-weighted value of the replaced walls minus the
 					' length-weighted mean thickness. For example, 0.45 − 0.30 gives an offset of
 					' 0.15.
+					If lunghezzaDisperdente = 0 Then Continue For
 					Dim deltaQ_SAnterior As Single = sommaVariazioneUPesata / lunghezzaDisperdente - sommaSpessoriPesata / lunghezzaTotale
 
 					Dim poly2D As WW.Math.Geometry.Polygon2D = ll.Grafica.GetPoligono(0, 0, New System.Drawing.RectangleF, False, False)
