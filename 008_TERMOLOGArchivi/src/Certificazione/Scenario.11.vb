@@ -310,9 +310,9 @@ Partial Public Class Scenario
         ' building objects.
         clHelperDBSqlCE.ChiudiDB(cn_new)
         cn_new = Nothing
-        ' This is a sum of useful floor areas, not a power. Being an Integer, it rounds each added
-        ' system total to a whole number.
-        Dim pot_utile As Integer = 0
+        ' This is a sum of useful floor areas, not a power. Being a Single, it keeps each added
+        ' system total as it is, fractions included.
+        Dim pot_utile As Single = 0
         Dim dict_Supcie_Utia_SI_H_W As New Dictionary(Of String, Single)
         ' Sums, once per heating or hot-water system GUID, the useful area of the units that use
         ' it. A plant serving both adds both systems, matching how quota_sup is built below.
@@ -360,8 +360,10 @@ Partial Public Class Scenario
                         If centrale.Serve_H Then quota_sup += dict_Supcie_Utia_SI_H_W(centrale.GUID_SI_H)
                         If centrale.Serve_W Then quota_sup += dict_Supcie_Utia_SI_H_W(centrale.GUID_SI_W)
                         Dim pompe = dict_Costi_Centrali_Termiche(centrale.GUID)
-                        pompe.IVA += sost.CostoIntervento.IVA * quota_sup / pot_utile
-                        pompe.CostoNonMiTE += sost.CostoIntervento.CostoMiTE * quota_sup / pot_utile
+                        If pot_utile > 0 Then
+                            pompe.IVA += sost.CostoIntervento.IVA * quota_sup / pot_utile
+                            pompe.CostoNonMiTE += (sost.CostoIntervento.CostoMiTE + sost.CostoIntervento.CostoNonMiTE) * quota_sup / pot_utile
+                        End If
                         pompe = Nothing
                     Next
                 Case E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE
@@ -372,7 +374,7 @@ Partial Public Class Scenario
                         If Not sistema Is Nothing Then
                             Dim pompe = dict_Costi_Centrali_Termiche(sistema.GUID)
                             pompe.IVA += sost.CostoIntervento.IVA
-                            pompe.CostoNonMiTE += sost.CostoIntervento.CostoMiTE
+                            pompe.CostoNonMiTE += sost.CostoIntervento.CostoMiTE + sost.CostoIntervento.CostoNonMiTE
                             pompe = Nothing
                         End If
                     End If
@@ -399,7 +401,7 @@ Partial Public Class Scenario
                             If Not sistema Is Nothing Then
                                 Dim pompe = dict_Costi_Centrali_Termiche(sistema.GUID)
                                 pompe.IVA += sost.CostoIntervento.IVA
-                                pompe.CostoNonMiTE += sost.CostoIntervento.CostoMiTE
+                                pompe.CostoNonMiTE += sost.CostoIntervento.CostoMiTE + sost.CostoIntervento.CostoNonMiTE
                                 pompe = Nothing
                             End If
                         ElseIf UTA.Serve_C Then
