@@ -138,7 +138,7 @@ Namespace Certificazione
                                 ' This is a percentage scale that makes the width 670 units: an
                                 ' image 1340 wide gives 50.
                                 Dim _calW = 100 * (670 / _img.Width)
-                                Dim _calH = 100 * (360 / _img.Width)
+                                Dim _calH = 100 * (360 / _img.Height)
                                 TERMOLOG.Strumenti.GestoreTxtControl.InserisciImmagine(txText, _f, True, CInt(_calW), CInt(_calH))
                                 ' The image is loaded only to read its size; insertion uses the
                                 ' file path, so it is released here.
