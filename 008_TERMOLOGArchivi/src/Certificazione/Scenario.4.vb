@@ -35,16 +35,18 @@ Namespace Certificazione
         End Sub
 
         Public Sub Salva()
-            On Error Resume Next
             Dim Id As String = dammiNomeFile()
             Dim myFileStream As New System.IO.StreamWriter(Id)
             Dim myXmlWriter As New XmlTextWriter(myFileStream)
-            myXmlWriter.WriteStartElement("Sostituzione")
-            WriteXml(myXmlWriter)
-            myXmlWriter.WriteEndElement()
-            ' Closing the writer first flushes the XML before the stream closes.
-            myXmlWriter.Close()
-            myFileStream.Close()
+            Try
+                myXmlWriter.WriteStartElement("Sostituzione")
+                WriteXml(myXmlWriter)
+                myXmlWriter.WriteEndElement()
+            Finally
+                ' Closing the writer first flushes the XML before the stream closes.
+                myXmlWriter.Close()
+                myFileStream.Close()
+            End Try
         End Sub
 
         Public Sub Remove_Sostituzioni_Con_File_accessori(ByVal edificio As TERMOLOG.Archivi.Edificio.Edificio)
