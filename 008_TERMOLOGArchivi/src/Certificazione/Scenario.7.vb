@@ -39,7 +39,7 @@ Partial Public Class Scenario
 
         ' With no replacements the Remove call fails and On Error Resume Next skips the Return, so
         ' the result is Nothing.
-        Return S.Remove(S.Length - 1, 1).ToString
+        Return S.Remove(S.Length - Environment.NewLine.Length, Environment.NewLine.Length).ToString
     End Function
 
 End Class
