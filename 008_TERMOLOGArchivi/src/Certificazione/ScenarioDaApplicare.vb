@@ -55,7 +55,7 @@ Public Class ScenarioDaApplicare
         relamping_eff_interno_prima = 0 : relamping_eff_interno_dopo = 0
         relamping_esterno = False : relamping_eff_esterno_prima = 0 : relamping_eff_esterno_dopo = 0
         relamping_controllo = 0 : relamping_luceArtificiale = 0
-        pellicola = Nothing : schermatura = Nothing
+        pellicola = Nothing : schermatura = Nothing : chiusura = Nothing
         EdificioNonDotatoDiSistemi_BACS = False
         bacs = Nothing : bacsCorrente = Nothing
         btrxZNR = Nothing
@@ -123,7 +123,7 @@ Public Class ScenarioDaApplicare
                     If Not cDaSostituire Is Nothing AndAlso cDaSostituire.Ibrida Then
                         Dim cCondensatrice As cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(cDaSostituire.GuidIbrida)
                         Dim cCondensatriceNuova As cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(cNuova.GuidIbrida)
-                        If Not cCondensatrice Is Nothing Then
+                        If Not cCondensatrice Is Nothing AndAlso Not cCondensatriceNuova Is Nothing Then
                             GUIDCentraleDaSostituire.Add(cCondensatrice.GUID)
                             GUIDCentraleNuova.Add(cCondensatriceNuova.GUID)
                             StatoGENERATORI_sostituiti.Add(pSostituzione.StatoGeneratori)
