@@ -1215,8 +1215,13 @@ Public Class Sostituzione
                 Dim stat As String = sostituzione.StatoGeneratori
                 If stat = "" Then stat = Edificio.CentraliTermiche(i).Stato
                 clCollezioneGeneratore_DB.CancellaTuttiIGeneratoridiEI_RecordDB_FileXML(Programma.Nome_dbRelazioneCorrente(folderTemp), Edificio.CentraliTermiche(i).GUID, folderTemp, False, stat)
+                Dim guidCentrale As String = Edificio.CentraliTermiche(i).GUID
                 If Edificio.CentraliTermiche(i).Ibrida Then
                     RemoveAccessori_SostituzioneGeneratori_2013(folderTemp, Edificio.CentraliTermiche(i).GuidIbrida, stat, Edificio)
+                    ' The linked central may have been before this one, shifting it down by one.
+                    If i >= Edificio.CentraliTermiche.Count OrElse Edificio.CentraliTermiche(i).GUID <> guidCentrale Then
+                        i -= 1
+                    End If
                 End If
                 ' Exit For right after RemoveAt is required. The loop bound was fixed when the
                 ' loop started, so continuing would index past the shortened list.
