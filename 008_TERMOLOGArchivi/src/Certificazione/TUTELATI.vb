@@ -288,17 +288,18 @@ Namespace Certificazione
         End Function
 
         Sub Salva(nomeFileXML As String)
-            On Error Resume Next
 
             Dim Path As String = nomeFileXML
             ' StreamWriter with only a path overwrites any existing file.
             Dim myXmlStreamWriter As New System.IO.StreamWriter(Path)
             Dim myXmlWriter As New System.Xml.XmlTextWriter(myXmlStreamWriter)
 
-            Me.WriteXml(myXmlWriter)
-
-            myXmlWriter.Close()
-            myXmlStreamWriter.Close()
+            Try
+                Me.WriteXml(myXmlWriter)
+            Finally
+                myXmlWriter.Close()
+                myXmlStreamWriter.Close()
+            End Try
 
         End Sub
 
