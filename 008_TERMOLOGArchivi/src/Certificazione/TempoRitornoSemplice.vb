@@ -56,8 +56,6 @@ Public Class TempoRitornoSemplice
     End Sub
 
     Public Sub Salva(ByVal fileName As String)
-        On Error Resume Next
-
         Dim s As New StreamWriter(fileName)
         Dim w As New XmlTextWriter(s)
         w.WriteStartElement("TRS")
