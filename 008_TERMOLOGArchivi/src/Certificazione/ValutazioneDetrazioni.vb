@@ -167,7 +167,7 @@ Namespace Certificazione
             Dim s As Single
             With DatiInput
                 ' 1
-                lDizionario.Add("serramenti", .CostoSerramenti)
+                lDizionario.Add("serramenti", .CostoSerramenti - .CostiPerStruttura(Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA).IVA - .CostiPerStrutturaComune(Sostituzione.E_TIPO_STRUTTURAS.E_FINESTRA).IVA)
 
                 ' 2
                 If InterventoTrainante AndAlso DatiOutput.Superficie25 Then
@@ -185,9 +185,9 @@ Namespace Certificazione
                 Else
                     a = .CostoOpache
                     s = .IVAOpache
-                    ' Otherwise the whole opaque cost, VAT included, goes under opache, and the
+                    ' Otherwise the whole opaque cost, net of VAT, goes under opache, and the
                     ' common-part key is still added with 0.
-                    lDizionario.Add("opache", .CostoOpache)
+                    lDizionario.Add("opache", a - s)
                     lDizionario.Add("opache_parti_comuni", 0)
                 End If
 
@@ -361,7 +361,7 @@ Namespace Certificazione
 
                             If Not .Accessibile Then
                                 Dim Note As String = "L’intervento proposto non riguarda i <b>serramenti</b> o i <b>generatori</b> dell’intervento non sono caldaie a condensazione o generatori a biomassa"
-                                If Not DatiInput.Strumentale Then
+                                If Not DatiInput.Strumentale AndAlso Not DatiInput.IRPEF Then
                                     Note = "L’intervento proposto è eseguito su un immobile <b>non strumentale</b>"
                                 End If
 
@@ -396,7 +396,7 @@ Namespace Certificazione
                                 If DatiInput.postCondensazione Then
                                     If Not DatiInput.InterventoTermoregolazione Then Note = "L’intervento proposto riguarda il generatore, ma non prevede un <b>sistema di termoregolazione</b>"
                                 End If
-                                If Not DatiInput.Strumentale Then
+                                If Not DatiInput.Strumentale AndAlso Not DatiInput.IRPEF Then
                                     Note = "L’intervento proposto è eseguito su un immobile <b>non strumentale</b>"
                                 End If
 
@@ -432,7 +432,7 @@ Namespace Certificazione
                                     Note = "L’intervento proposto interessa una superficie superiore al 25% della superficie disperdente dell’edificio, ma questo non è un <b>condominio</b>." &
                                         IIf(DatiInput.NrUI = 1, " Non puoi eseguire una valutazione su unità indipendenti", " Devi eseguire una valutazione per l’intero immobile")
                                 End If
-                                If Not DatiInput.Strumentale Then
+                                If Not DatiInput.Strumentale AndAlso Not DatiInput.IRPEF Then
                                     Note = "L’intervento proposto è eseguito su un immobile <b>non strumentale</b>"
                                 End If
 
@@ -469,7 +469,7 @@ Namespace Certificazione
                                     Note = "L’intervento proposto interessa una superficie superiore al 25% della superficie disperdente dell’edificio, ma questo non è un <b>condominio</b>." &
                                         IIf(DatiInput.NrUI = 1, " Non puoi eseguire una valutazione su unità indipendenti", " Devi eseguire una valutazione per l’intero immobile")
                                 End If
-                                If Not DatiInput.Strumentale Then
+                                If Not DatiInput.Strumentale AndAlso Not DatiInput.IRPEF Then
                                     Note = "L’intervento proposto è eseguito su un immobile <b>non strumentale</b>"
                                 End If
 
@@ -585,24 +585,25 @@ Namespace Certificazione
                                     End If
 
                                     ' Inside this block each later matching condition replaces
-                                    ' Note with its own sentence, so only the last matching one is
-                                    ' shown.
+                                    ' the sentence added before it, keeping the residential remark,
+                                    ' so only the last matching one is shown.
                                     If Not InterventoTrainante Then
                                         If Note <> "" Then Note &= "<br/>"
+                                        Dim lNotaResidenziale As String = Note
                                         If Not DatiOutput.Superficie25 Then
-                                            Note = "L’intervento proposto interessa una superficie <b>inferiore al 25%</b> della superficie disperdente dell’edificio"
+                                            Note = lNotaResidenziale & "L’intervento proposto interessa una superficie <b>inferiore al 25%</b> della superficie disperdente dell’edificio"
                                         End If
 
                                         If DatiInput.Condominio AndAlso ((DatiInput.InterventoSuGeneratoreH AndAlso DatiInput.Autonomo) OrElse (DatiInput.InterventoSuGeneratoreW AndAlso DatiInput.AutonomoW)) Then
-                                            Note = "L’intervento proposto non interessa <b>parti comuni di impianto centralizzato</b>"
+                                            Note = lNotaResidenziale & "L’intervento proposto non interessa <b>parti comuni di impianto centralizzato</b>"
                                         End If
 
                                         If DatiInput.postTeleriscaldamento AndAlso DatiInput.ComuneMontano AndAlso DatiInput.ComuneSoggettoAdInfrazione AndAlso (Not DatiInput.Condominio OrElse Not DatiInput.Autonomo) Then
-                                            Note = "Il passaggio a teleriscaldamento è consentito solamente in comuni montani non soggetti a procedura di infrazione"
+                                            Note = lNotaResidenziale & "Il passaggio a teleriscaldamento è consentito solamente in comuni montani non soggetti a procedura di infrazione"
                                         End If
 
                                         If DatiInput.postBiomassa AndAlso DatiInput.NrUI = 1 AndAlso DatiInput.ComuneMontano AndAlso (DatiInput.ComuneSoggettoAdInfrazione OrElse Not DatiInput.AreaNonMetanizzata) Then
-                                            Note = "La sostituzione con impianto a biomasse è consentita solamente in comuni montani non soggetti a procedura di infrazione"
+                                            Note = lNotaResidenziale & "La sostituzione con impianto a biomasse è consentita solamente in comuni montani non soggetti a procedura di infrazione"
                                         End If
                                     End If
 
