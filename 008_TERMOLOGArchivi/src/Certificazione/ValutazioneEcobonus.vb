@@ -226,6 +226,7 @@ Namespace Certificazione
             Dim risultato As New AccessoDetrazione(Bonus.TipoDiBonus)
 
             risultato.Accessibile = Accessibile
+            risultato.Costo = Costo
             risultato.SpesaMassima = SpesaMassima
             risultato.DetrazioneMassima = DetrazioneMassima
             risultato.SpesaDetraibile = SpesaDetraibile
@@ -311,7 +312,7 @@ Namespace Certificazione
 
 
         Public Sub Salva(ByVal fileName As String)
-            On Error Resume Next
+            On Error GoTo 0
 
             ' An existing file at this path is overwritten.
             Dim fp As New StreamWriter(fileName)

@@ -269,9 +269,8 @@ Public Class ValutazioneMassimaliSpesa
     End Sub
 
     Public Sub Salva(fileName As String)
-        ' The file is overwritten, and errors are swallowed, so a failed save gives no signal to
-        ' the caller.
-        On Error Resume Next
+        ' The file is overwritten, and a failed save raises to the caller.
+        On Error GoTo 0
         Dim sw As New IO.StreamWriter(fileName)
         Dim writer As New System.Xml.XmlTextWriter(sw)
         writer.WriteStartElement("Massimali")
