@@ -54,23 +54,23 @@ Public Class ValutazioneEconomica
 
     Public Sub Carica(ByVal fileName As String)
 
-        On Error Resume Next
-
         ' A missing file leaves the evaluation unchanged and raises nothing.
         If IO.File.Exists(fileName) = False Then Exit Sub
         Dim reader = New IO.StreamReader(fileName)
         Dim xmlReader = New XmlTextReader(reader)
 
-        ' The file holds a VAL15459 root wrapping DatiInput, DatiOutput and then the calculation
-        ' items, in the order WriteXml produces.
-        xmlReader.ReadStartElement("VAL15459")
+        Try
+            ' The file holds a VAL15459 root wrapping DatiInput, DatiOutput and then the calculation
+            ' items, in the order WriteXml produces.
+            xmlReader.ReadStartElement("VAL15459")
 
-        Me.ReadXml(xmlReader)
+            Me.ReadXml(xmlReader)
 
-        xmlReader.ReadEndElement()
-
-        xmlReader.Close()
-        reader.Close()
+            xmlReader.ReadEndElement()
+        Finally
+            xmlReader.Close()
+            reader.Close()
+        End Try
 
     End Sub
 
@@ -102,20 +102,20 @@ Public Class ValutazioneEconomica
 
     Public Sub Salva(ByVal fileName As String)
 
-        On Error Resume Next
-
         ' The target file is overwritten.
         Dim writer = New IO.StreamWriter(fileName)
         Dim xmlWriter = New XmlTextWriter(writer)
 
-        xmlWriter.WriteStartElement("VAL15459")
+        Try
+            xmlWriter.WriteStartElement("VAL15459")
 
-        Me.WriteXml(xmlWriter)
+            Me.WriteXml(xmlWriter)
 
-        xmlWriter.WriteEndElement()
-
-        xmlWriter.Close()
-        writer.Close()
+            xmlWriter.WriteEndElement()
+        Finally
+            xmlWriter.Close()
+            writer.Close()
+        End Try
 
     End Sub
 
@@ -972,7 +972,7 @@ Public Class ValutazioneEconomica
                     DatiOutput.Rd(i) = (1 / (1 + DatiOutput.Rr / 100)) ^ i
                     ' Annuity factor for i yearly payments. With Rr = 3 %, fpv(10) = (1 -
                     ' 0.7441)/0.03 = 8.530, and a(10) = 1/8.530 = 0.1172.
-                    DatiOutput.fpv(i) = (1 - (1 + DatiOutput.Rr / 100) ^ (-i)) / (DatiOutput.Rr / 100)
+                    DatiOutput.fpv(i) = If(DatiOutput.Rr = 0, CDbl(i), (1 - (1 + DatiOutput.Rr / 100) ^ (-i)) / (DatiOutput.Rr / 100))
                     DatiOutput.a(i) = 1 / DatiOutput.fpv(i)
                 End If
             Next
@@ -1171,7 +1171,7 @@ Public Class ValutazioneEconomica
                             ' A purchase falls in year 0 and again at every multiple of the useful
                             ' life. The final year is excluded, since a unit bought then would add
                             ' no service within the period.
-                            If n Mod .AnnoFine = 0 AndAlso n <> Me.DatiInput.Periodo Then
+                            If (n = 0 OrElse (.AnnoFine <> 0 AndAlso n Mod .AnnoFine = 0)) AndAlso n <> Me.DatiInput.Periodo Then
                                 valore = .Costo
                             End If
 
@@ -1189,7 +1189,7 @@ Public Class ValutazioneEconomica
                             ' Disposal falls at every positive multiple of AnnoFine, the final
                             ' year included. This differs from purchases, which stop before the
                             ' final year.
-                            If n > 0 AndAlso (n Mod .AnnoFine = 0) Then
+                            If n > 0 AndAlso .AnnoFine <> 0 AndAlso (n Mod .AnnoFine = 0) Then
                                 valore = .Costo
                             End If
 
@@ -1266,7 +1266,7 @@ Public Class ValutazioneEconomica
                             ' The residual is skipped only when n is both a multiple of the life
                             ' and the last year. There SettaValoriNominali adds no repurchase, so
                             ' nothing remains to offset.
-                            If n Mod .AnnoFine <> 0 OrElse n <> Me.DatiInput.Periodo Then
+                            If .AnnoFine <> 0 AndAlso (n Mod .AnnoFine <> 0 OrElse n <> Me.DatiInput.Periodo) Then
                                 ' For initial costs the final value is the running sum of
                                 ' discounted purchases minus the residual of the unit in service
                                 ' at year n. ((Int(n/L)+1)*L - n)/L is the share of life still
