@@ -250,6 +250,7 @@ Public Class ValutazioneMassimaliSpesa
         ' The reader must already be on the first child of Massimali. The end tag is read only
         ' when the reader is on </ed>, so an empty <ed/> is handled as well.
         If reader.Name = "ed" Then
+            If MassimaliEdificio Is Nothing Then MassimaliEdificio = New MassimaleUI()
             MassimaliEdificio.ReadXml(reader)
             reader.ReadStartElement("ed")
             If reader.Name = "ed" AndAlso reader.NodeType = Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
