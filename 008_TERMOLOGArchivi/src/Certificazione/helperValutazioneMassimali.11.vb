@@ -185,12 +185,12 @@ Namespace Certificazione
                End If
             Next
 
-            ' These are building-level totals: each active plant serving heating adds its whole
-            ' per-plant cost, not a share. Plants serving only hot water are not scanned here.
+            ' These are building-level totals: each active plant serving heating or hot water adds
+            ' its whole per-plant cost, not a share.
             If prog.InterventiProgetto.SostituzioneImpianto Then
                If prog.InterventiProgetto.SostituzioneImpiantoRiscaldamento OrElse prog.InterventiProgetto.SostituzioneImpiantoACS Then
                   For Each cclT In ClGlobal.edificio.Get_CentraliTermiche_Attive(prog)
-                     If cclT.Serve_H Then
+                     If cclT.Serve_H OrElse cclT.Serve_W Then
                         For index As Integer = 0 To cclT.generatori_XML.Count - 1
                            ' Every category other than cogeneration counts as a replaceable
                            ' generator here.
