@@ -370,6 +370,8 @@ Partial Public Module helperValutazioneMassimali
                         ' The window's share in the unit is used to scale its costs and IVA. The
                         ' compenso stays per m².
                         Part_superficie_UI = supUI_Intervento / InfoInterventiAnteOperam.Uso_Fin (serra1.Id)
+                        Dim QuotaSerramentoMiTE As Single = If (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE <> 0, serra1.CostoMiTE / (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE), 1)
+                        Dim QuotaSchermaturaMiTE As Single = If (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE <> 0, serra1.CostoSchermaturaMiTE / (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE), 0)
 
                         If serra1.StrutturaOggettoIntervento OrElse
                            serra1.siTrasm Then
@@ -379,12 +381,12 @@ Partial Public Module helperValutazioneMassimali
                                 ' shading in proportion to their MiTE costs. Example: CostoMiTE
                                 ' 600, CostoSchermaturaMiTE 200, CostoNonMiTE 100, share 0.5 gives
                                 ' 300 + 100 × 0.5 × 0.75 = 337.5 here and 112.5 for shading. With
-                                ' both MiTE costs at zero, the Single division yields NaN rather
-                                ' than raising an error.
-                                CostoIntervento = serra1.CostoMiTE * Part_superficie_UI + serra1.CostoNonMiTE * Part_superficie_UI * serra1.CostoMiTE / (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE)
+                                ' both MiTE costs at zero, the whole non-MiTE cost and IVA go to
+                                ' the window.
+                                CostoIntervento = serra1.CostoMiTE * Part_superficie_UI + serra1.CostoNonMiTE * Part_superficie_UI * QuotaSerramentoMiTE
                                 Uim_SpesaMassimaliUI.AddCostoIntervento (MassimaleIntervento.TipoInterventoMassimale.Serramenti,
                                                                          CostoIntervento,
-                                                                         serra1.IVA * Part_superficie_UI * serra1.CostoMiTE / (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE),
+                                                                         serra1.IVA * Part_superficie_UI * QuotaSerramentoMiTE,
                                                                          0,
                                                                          0,
                                                                          serramentoEditetoCompensoUnitario * supUI_Intervento)
@@ -398,10 +400,10 @@ Partial Public Module helperValutazioneMassimali
                                     ' This is the shading counterpart of the window split above.
                                     ' The two parts always add back to the window's full non-MiTE
                                     ' cost and IVA times its share.
-                                    CostoIntervento = serra1.CostoSchermaturaMiTE * Part_superficie_UI + serra1.CostoNonMiTE * Part_superficie_UI * serra1.CostoSchermaturaMiTE / (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE)
+                                    CostoIntervento = serra1.CostoSchermaturaMiTE * Part_superficie_UI + serra1.CostoNonMiTE * Part_superficie_UI * QuotaSchermaturaMiTE
                                     Uim_SpesaMassimaliUI.AddCostoIntervento (MassimaleIntervento.TipoInterventoMassimale.Schermature,
                                                                              CostoIntervento,
-                                                                             serra1.IVA * Part_superficie_UI * serra1.CostoSchermaturaMiTE / (serra1.CostoMiTE + serra1.CostoSchermaturaMiTE),
+                                                                             serra1.IVA * Part_superficie_UI * QuotaSchermaturaMiTE,
                                                                              0,
                                                                              0,
                                                                              schermaturaEditetoCompensoUnitario * supUI_Intervento)

@@ -310,7 +310,7 @@ Namespace Certificazione
                                 ' VAT is cut to the window's part of the MiTE cost, leaving out
                                 ' shading. For example, 6000 / (6000 + 2000) keeps 0.75 of the
                                 ' VAT.
-                                muivm.AddCostoIntervento(TipoInterventoMassimale.Serramenti, fk * pesoGenerale, Finestra.IVA * pesoGenerale * Finestra.CostoMiTE / (Finestra.CostoMiTE + Finestra.CostoSchermaturaMiTE), 0, 0, MCK_ZNRPareti * suo)
+                                muivm.AddCostoIntervento(TipoInterventoMassimale.Serramenti, fk * pesoGenerale, If(Finestra.CostoMiTE + Finestra.CostoSchermaturaMiTE <> 0, Finestra.IVA * pesoGenerale * Finestra.CostoMiTE / (Finestra.CostoMiTE + Finestra.CostoSchermaturaMiTE), Finestra.IVA * pesoGenerale), 0, 0, MCK_ZNRPareti * suo)
                             End If
 
                         End If

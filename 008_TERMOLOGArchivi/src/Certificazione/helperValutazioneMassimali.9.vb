@@ -207,6 +207,8 @@ Namespace Certificazione
                     For Each serramentoInfo In InfoInterventiAnteOperam.Serramenti
                         ' A window can feed both the window category and the shading category. The
                         ' conditions here and below are checked independently.
+                        Dim QuotaSerramentoMiTE As Single = If(serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE <> 0, serramentoInfo.CostoMiTE / (serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE), 1)
+                        Dim QuotaSchermaturaMiTE As Single = If(serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE <> 0, serramentoInfo.CostoSchermaturaMiTE / (serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE), 0)
                         If serramentoInfo.StrutturaOggettoIntervento OrElse serramentoInfo.siTrasm Then
 
                             If ClGlobal.prog.InterventiProgetto.Serramenti Then
@@ -214,8 +216,8 @@ Namespace Certificazione
                                 ' and shading by their MiTE cost share. Example: window 800,
                                 ' shading 200, shared 100, VAT 50 gives the window 880 with VAT
                                 ' 40, and the shading 220 with VAT 10.
-                                SpesaTotaleStrutture = serramentoInfo.CostoMiTE + serramentoInfo.CostoNonMiTE * serramentoInfo.CostoMiTE / (serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE)
-                                .AddCostoIntervento(TipoInterventoMassimale.Serramenti, SpesaTotaleStrutture, serramentoInfo.IVA * serramentoInfo.CostoMiTE / (serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE), 0, 0, 0)
+                                SpesaTotaleStrutture = serramentoInfo.CostoMiTE + serramentoInfo.CostoNonMiTE * QuotaSerramentoMiTE
+                                .AddCostoIntervento(TipoInterventoMassimale.Serramenti, SpesaTotaleStrutture, serramentoInfo.IVA * QuotaSerramentoMiTE, 0, 0, 0)
                             End If
                         End If
                         If serramentoInfo.siTrasmVetro OrElse serramentoInfo.siTrasm Then
@@ -223,8 +225,8 @@ Namespace Certificazione
                             ' window is not marked as lacking both mobile shading and shutters.
                             If ClGlobal.prog.InterventiProgetto.SchermatureMobili AndAlso
                                (Not serramentoInfo.boolNessunaSchermaturaMobile OrElse Not serramentoInfo.SenzaTapparelle) Then
-                                SpesaTotaleStrutture = serramentoInfo.CostoSchermaturaMiTE + serramentoInfo.CostoNonMiTE * serramentoInfo.CostoSchermaturaMiTE / (serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE)
-                                .AddCostoIntervento(TipoInterventoMassimale.Schermature, SpesaTotaleStrutture, serramentoInfo.IVA * serramentoInfo.CostoSchermaturaMiTE / (serramentoInfo.CostoMiTE + serramentoInfo.CostoSchermaturaMiTE), 0, 0, 0)
+                                SpesaTotaleStrutture = serramentoInfo.CostoSchermaturaMiTE + serramentoInfo.CostoNonMiTE * QuotaSchermaturaMiTE
+                                .AddCostoIntervento(TipoInterventoMassimale.Schermature, SpesaTotaleStrutture, serramentoInfo.IVA * QuotaSchermaturaMiTE, 0, 0, 0)
                             End If
                         End If
                     Next
