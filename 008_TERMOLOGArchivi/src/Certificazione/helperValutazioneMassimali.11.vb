@@ -178,7 +178,7 @@ Namespace Certificazione
                            ' amount is costo_intervento_su_Solare times superficieServita.
                            ' Example: 50 €/m² with an 80 m² unit drawing both heating and hot
                            ' water gives 50 × 160 = 8000. No fee is added for solar.
-                           UiV.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.SolareTermico, costo_intervento_su_Solare * superficieSistemiImpiantistici * superficieServita / superficieSistemiImpiantistici, 0, 0, 0, 0)
+                           If superficieSistemiImpiantistici > 0 Then UiV.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.SolareTermico, costo_intervento_su_Solare * superficieSistemiImpiantistici * superficieServita / superficieSistemiImpiantistici, 0, 0, 0, 0)
                         End If
                      End If
                   Next

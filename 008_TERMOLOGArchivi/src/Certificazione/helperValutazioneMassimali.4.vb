@@ -296,7 +296,10 @@ Partial Public Module helperValutazioneMassimali
                         ' Because supImp cancels out, this equals uc_cost_SolTerm * costo. costo
                         ' adds targetCostUI once per service the unit uses. With a rate of 500,
                         ' targetCostUI 80 and both H and W used, the entry is 500 * 160 = 80000.
-                        Massimale.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.SolareTermico, (uc_cost_SolTerm * supImp) * costo / supImp, 0, 0, 0, 0)
+                        ' A unit using neither served system adds no entry.
+                        If supImp > 0 Then
+                            Massimale.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.SolareTermico, (uc_cost_SolTerm * supImp) * costo / supImp, 0, 0, 0, 0)
+                        End If
                     End If
                 Next
             End If
