@@ -274,7 +274,9 @@ Partial Public Module helperValutazioneMassimali
                                     ' shading in the ratio CostoMiTE : CostoSchermaturaMiTE. For
                                     ' example, 800 and 200 send 80% to Serramenti here and 20% to
                                     ' Schermature at the shading entry below.
-                                    max.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Serramenti, coStrutture * fattoreRipartizione, op.IVA * fattoreRipartizione * op.CostoMiTE / (op.CostoMiTE + op.CostoSchermaturaMiTE), op.CostoNonMiTE * fattoreRipartizione * op.CostoMiTE / (op.CostoMiTE + op.CostoSchermaturaMiTE), coOpaque * fattoreRipartizione, infoSerrTrasm * SupStruttura)
+                                    Dim quotaSerramento As Single = 1
+                                    If op.CostoMiTE + op.CostoSchermaturaMiTE <> 0 Then quotaSerramento = op.CostoMiTE / (op.CostoMiTE + op.CostoSchermaturaMiTE)
+                                    max.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Serramenti, coStrutture * fattoreRipartizione, op.IVA * fattoreRipartizione * quotaSerramento, op.CostoNonMiTE * fattoreRipartizione * quotaSerramento, coOpaque * fattoreRipartizione, infoSerrTrasm * SupStruttura)
                                 End If
                             End If
                             If op.siTrasmVetro OrElse op.siTrasm Then
@@ -286,7 +288,9 @@ Partial Public Module helperValutazioneMassimali
                                     ' The suffix gives the shading its own MiTE cost key, separate
                                     ' from the window entry that uses the bare GUID.
                                     dammiCostoMiTE(scenario.ValutazioneMassimaliMiTE, op.GUID & " - Schermature mobili", coStrutture, coOpaque)
-                                    max.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Schermature, coStrutture * fattoreRipartizione, op.IVA * fattoreRipartizione * op.CostoSchermaturaMiTE / (op.CostoMiTE + op.CostoSchermaturaMiTE), op.CostoNonMiTE * fattoreRipartizione * op.CostoSchermaturaMiTE / (op.CostoMiTE + op.CostoSchermaturaMiTE), coOpaque * fattoreRipartizione, infoSerrSchermature * SupStruttura)
+                                    Dim quotaSchermatura As Single = 0
+                                    If op.CostoMiTE + op.CostoSchermaturaMiTE <> 0 Then quotaSchermatura = op.CostoSchermaturaMiTE / (op.CostoMiTE + op.CostoSchermaturaMiTE)
+                                    max.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Schermature, coStrutture * fattoreRipartizione, op.IVA * fattoreRipartizione * quotaSchermatura, op.CostoNonMiTE * fattoreRipartizione * quotaSchermatura, coOpaque * fattoreRipartizione, infoSerrSchermature * SupStruttura)
                                 End If
                             End If
                         End If
@@ -389,12 +393,12 @@ Partial Public Module helperValutazioneMassimali
                 If Not UUID_considerati.Contains(sfa.GUID) Then
                     If ClGlobal.prog.InterventiProgetto.BatterieAccumulo Then
                         Dim capacità As Single = dictFotoCapacità(sfa.GUID).Item3
-                        vr.MassimaliEdificio.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Batterie, coEnergia_Accumulo * capacità, ClGlobal.prog.InterventiProgetto.BatterieAccumulo_IVA * capacità / ClGlobal.prog.InterventiProgetto.CapacitàBatterie, 0, 0, coAccumulo * capacità)
+                        vr.MassimaliEdificio.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Batterie, coEnergia_Accumulo * capacità, If(ClGlobal.prog.InterventiProgetto.CapacitàBatterie > 0, ClGlobal.prog.InterventiProgetto.BatterieAccumulo_IVA * capacità / ClGlobal.prog.InterventiProgetto.CapacitàBatterie, 0), 0, 0, coAccumulo * capacità)
                         vr.MassimaliEdificio.Interventi(MassimaleIntervento.TipoInterventoMassimale.Batterie).SpesaMassima += ValutazioneDetrazioni.LimiteSpesaSuperbonus_Batterie(scenario.ValutazioneDetrazioni.DatiInput, capacità)
                     End If
                     If ClGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico Then
                         Dim potenza As Single = dictFotoCapacità(sfa.GUID).Item2
-                        vr.MassimaliEdificio.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico, coEnergia_Fotovoltaico * potenza, ClGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico_IVA * potenza / ClGlobal.prog.InterventiProgetto.PotenzaFotovoltaico, 0, 0, coFotovoltaico * potenza)
+                        vr.MassimaliEdificio.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico, coEnergia_Fotovoltaico * potenza, If(ClGlobal.prog.InterventiProgetto.PotenzaFotovoltaico > 0, ClGlobal.prog.InterventiProgetto.InstallazioneFotovoltaico_IVA * potenza / ClGlobal.prog.InterventiProgetto.PotenzaFotovoltaico, 0), 0, 0, coFotovoltaico * potenza)
                         vr.MassimaliEdificio.Interventi(MassimaleIntervento.TipoInterventoMassimale.Fotovoltaico).SpesaMassima += ValutazioneDetrazioni.LimiteSpesaSuperbonus_Fotovoltaico(scenario.ValutazioneDetrazioni.DatiInput, potenza)
                     End If
                 End If
