@@ -229,7 +229,11 @@ Partial Public Module helperValutazioneMassimali
                 'serramenti presenti
                 If prog.InterventiProgetto.Serramenti Then
                     If InfoInterventiAnteOperam.Serramenti.Count > 0 Then
-                        If prog.InterventiProgetto.BarriereArchitettoniche_Costo = 0 Then
+                        Dim costoFinestre As Single
+                        For Each serramento In InfoInterventiAnteOperam.Serramenti
+                            costoFinestre += serramento.CostoMiTE + serramento.CostoNonMiTE
+                        Next
+                        If costoFinestre = 0 Then
                             StrutturaSenzaCosto = True
                             InterventiSenzaCosto.Add("Sostituzione serramenti")
                         End If
@@ -243,7 +247,7 @@ Partial Public Module helperValutazioneMassimali
                                 ' 2000 = 165. Its fee is the per-square-metre fee times its
                                 ' surface. Windows count only if they are
                                 ' StrutturaOggettoIntervento or siTrasm.
-                                If finestra.StrutturaOggettoIntervento OrElse finestra.siTrasm Then .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, finestra.CostoMiTE + finestra.CostoNonMiTE, finestra.IVA * finestra.CostoMiTE / (finestra.CostoMiTE + finestra.CostoSchermaturaMiTE), 0, 0, compensoEquivalentePerFinestra * superficie)
+                                If finestra.StrutturaOggettoIntervento OrElse finestra.siTrasm Then .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, finestra.CostoMiTE + finestra.CostoNonMiTE, If(finestra.CostoMiTE + finestra.CostoSchermaturaMiTE <> 0, finestra.IVA * finestra.CostoMiTE / (finestra.CostoMiTE + finestra.CostoSchermaturaMiTE), finestra.IVA), 0, 0, compensoEquivalentePerFinestra * superficie)
                             End If
                         Next
                     End If
@@ -371,7 +375,7 @@ Partial Public Module helperValutazioneMassimali
 
             With MassimaliSpesa.MassimaliEdificio
                 'barriere architettoniche
-                .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, prog.InterventiProgetto.BarriereArchitettoniche_Costo, 0, 0, 0, infoCompensi.OpereEdilizie.BarriereArchitettoniche.Compenso)
+                .AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Barriere, prog.InterventiProgetto.BarriereArchitettoniche_Costo, prog.InterventiProgetto.BarriereArchitettoniche_IVA, 0, 0, infoCompensi.OpereEdilizie.BarriereArchitettoniche.Compenso)
             End With
 
         End If
