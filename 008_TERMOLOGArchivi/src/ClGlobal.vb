@@ -929,7 +929,7 @@ Public Class ClGlobal
                 If SkipIfPresent = False Then MsgBox(My.Resources.Resources.La_struttura_selezionata_è_già, vbInformation, My.Resources.Resources.Attenzione)
                 rsRelazione.Close()
                 rsArchivio.Close()
-                clHelperDBSqlCE.ChiudiDB(cnnRelazione)
+                If CnnrelazioneChiudi Then clHelperDBSqlCE.ChiudiDB(cnnRelazione)
                 clHelperDBSqlCE.ChiudiDB(cnnArchivio)
                 Exit Sub
             Else
@@ -958,7 +958,7 @@ Public Class ClGlobal
                         'esiste già, e skip è true quindi esco
                         rsRelazione.Close()
                         rsArchivio.Close()
-                        clHelperDBSqlCE.ChiudiDB(cnnRelazione)
+                        If CnnrelazioneChiudi Then clHelperDBSqlCE.ChiudiDB(cnnRelazione)
                         clHelperDBSqlCE.ChiudiDB(cnnArchivio)
                         Exit Sub
                     End If
@@ -1174,10 +1174,11 @@ Public Class ClGlobal
                             copiaSingoloRecord(rsArchivio, cmdRelazione, "Struttura_Def")
 
                         Loop
+                        rsArchivio.Close()
 
 
                     Loop
-                    cmdArchivio.CommandText = "SELECT * FROM Finestre_Associazioni WHERE tipoStruttura=1 AND idfinestra=" & idRecord
+                    cmdArchivio.CommandText = "SELECT * FROM Finestre_Associazioni WHERE tipoStruttura=4 AND idfinestra=" & idRecord
                     If rst.IsClosed = False Then rst.Close()
                     rst = cmdArchivio.ExecuteReader
 
@@ -1218,6 +1219,7 @@ Public Class ClGlobal
                         Do While rsArchivio.Read
                             copiaSingoloRecord(rsArchivio, cmdRelazione, "PontiTermici")
                         Loop
+                        rsArchivio.Close()
 
                     Loop
 
@@ -1227,14 +1229,14 @@ Public Class ClGlobal
                     'chiudo il recordset
 
                     Dim IDNew As Integer = IIf(boolNuovoRecord, IDNuovoRecord, idRecord)
-                    If rsArchivio.IsClosed = True Then rsArchivio.Close()
+                    If rsArchivio.IsClosed = False Then rsArchivio.Close()
                     ' Acoustic rows of tipo 1 or 4 are copied under IDNew, which is the new ID
                     ' when one was assigned and idRecord otherwise. Their own id is regenerated.
                     cmdArchivio.CommandText = String.Format("SELECT * FROM Acustica WHERE (tipo=1 Or tipo=4) And idStruttura={0}",
                                             idRecord.ToString)
                     rsArchivio = cmdArchivio.ExecuteReader()
                     Dim IDNewSecondario As Integer
-                    Do While rsArchivio.Read
+                    Do While rsArchivio.IsClosed = False AndAlso rsArchivio.Read
                         'ora aggiungo i record figlio
                         IDNewSecondario = copiaSingoloRecord(rsArchivio, cmdRelazione, "Acustica", "id", IDNew, "idstruttura")
                     Loop
@@ -1648,6 +1650,7 @@ Public Class ClGlobal
 
         'ora inserisco i materiali
         If idSorgenteNuovo > 0 Then
+            If nomeSorgente <> "" Then idSorgente = rsSorgente.Item("idstruttura")
             If rsSorgente.IsClosed = False Then rsSorgente.Close()
             cmdSorgente.CommandText = "SELECT * FROM Struttura_Def WHERE idStruttura=" & idSorgente
 
