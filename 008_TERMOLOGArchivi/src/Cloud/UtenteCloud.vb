@@ -201,6 +201,7 @@ Namespace Cloud
             InitWebService()
             ' Replaces the profile with the server result. If that is Nothing, Valido becomes
             ' False.
+            Utente = New www2.cl_utente
             Utente = WSLogical.ottieni_info_dettagliate_utente(EmailCrypt, PasswordCrypt)
             If Utente IsNot Nothing Then
                 ' NON DEVE ESSERE CRITTOGRAFATA (altrimenti non valida le info)
@@ -233,11 +234,13 @@ Namespace Cloud
                                                   WebServiceRalvaLin.clWS.Crittografa(Fax),
                                                   WebServiceRalvaLin.clWS.Crittografa(Professione),
                                                   errore)
+            If Err.Number <> 0 Then errore = Err.Description : Return False
             ' The service reports failure only through errore; empty means success.
             If Not String.IsNullOrEmpty(errore) Then
                 Return False
             End If
             errore = WS.Utente_Set(EmailCrypt, PasswordCrypt, NickUtente)
+            If Err.Number <> 0 Then errore = Err.Description : Return False
             If Not String.IsNullOrEmpty(errore) Then
                 Return False
             End If
@@ -285,10 +288,12 @@ Namespace Cloud
                                               WebServiceRalvaLin.clWS.Crittografa(Proviene),
                                               RichiedeCd,
                                               errore)
+            If Err.Number <> 0 Then errore = Err.Description : Return False
             If Not String.IsNullOrEmpty(errore) Then
                 Return False
             End If
             errore = WS.Utente_Set(EmailCrypt, PasswordCrypt, NickUtente)
+            If Err.Number <> 0 Then errore = Err.Description : Return False
             If Not String.IsNullOrEmpty(errore) Then
                 Return False
             End If
