@@ -81,7 +81,9 @@ Namespace Cloud
                 If i = 6 Or i = 7 Then
                     cm.CommandText &= " WHERE Protetto=0"
                 End If
+                rd = Nothing
                 rd = cm.ExecuteReader
+                If rd Is Nothing Then Continue For
                 ' Updates are collected and run only after the reader is closed, because the same
                 ' command object is reused.
                 Dim sqlupdate As New List(Of String)
@@ -105,7 +107,6 @@ Namespace Cloud
             Return Nothing
         End Function
         Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-            On Error Resume Next
             If reader.Name = vbNullString Then reader.MoveToContent()
             If reader.Name = "x" OrElse reader.Name = "ElementiCloud" Then
                 Dim num As Integer
