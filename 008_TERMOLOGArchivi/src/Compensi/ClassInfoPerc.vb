@@ -44,7 +44,7 @@ Namespace Compensi
                                      selezione As String,
                                      salvaFile As Boolean,
                                      nomeUnità As String) As Boolean
-            On Error Resume Next
+            On Error GoTo ErroreScrittura
 
             ' The check ignores case, so "DATI.XML" is kept as is while "dati" becomes "dati.xml".
             If Not fileXML.ToLower.EndsWith(".xml") Then
@@ -146,9 +146,15 @@ Namespace Compensi
             ' The XML writer is closed before the stream so its buffered output reaches the file.
             writer.Close()
             sw.Close()
-            ' With On Error Resume Next any failure while writing is skipped, so the result only
-            ' tells whether a file exists at this path.
+            ' Any failure while writing jumps to the handler below and returns False; otherwise
+            ' the result tells whether a file exists at this path.
             Return File.Exists(fileXML)
+ErroreScrittura:
+            On Error GoTo -1
+            On Error Resume Next
+            writer.Close()
+            sw.Close()
+            Return False
         End Function
 
         ''' <summary>
