@@ -561,14 +561,14 @@ Namespace Contabilizzazione
 				' "Part".
 				If reader.Name = "Upa" Then Me.Partecipante = CInt(IIf(CBool(reader.ReadElementString("Upa")), E_PARTECIPANTE.Partecipa, E_PARTECIPANTE.NonPartecipa_Autorizza))
 				If reader.Name = "Part" Then Me.Partecipante = CInt(reader.ReadElementString("Part"))
-				' DataRilievo is stored as the UTC calendar date in the current culture's short
+				' DataRilievo is stored as the local calendar date in the current culture's short
 				' date format, so the time of day is lost. Anything after the first space is
 				' dropped before CDate parses it with the current culture. So "03/04/2020" reads
 				' as 3 April under a dd/MM culture and as 4 March under MM/dd.
 				If reader.Name = "DataRilievo" Then
 					Dim stringa As String = reader.ReadElementString()
 					If stringa.Contains(" ") Then stringa = stringa.Substring(0, stringa.IndexOf(" "))
-					Me.DataRilievo = CDate(stringa).ToLocalTime
+					Me.DataRilievo = CDate(stringa)
 				End If
 				Me.AutoreRilievo = reader.ReadElementString("AutoreRilievo")
 				Me.PotenzaInstallataH = Val(reader.ReadElementString("PotenzaInstallataH"))
@@ -661,7 +661,7 @@ Namespace Contabilizzazione
 						Me.Subalterno = dati(4).Trim
 						' dati(5) is trimmed before the "/" is put back, so "A/3" matches the
 						' list.
-						If dati.Length = 7 Then Me.CategoriaCatastale = convertiCategoria(dati(5).Trim & "/" & dati(6))
+						If dati.Length = 7 Then Me.CategoriaCatastale = convertiCategoria(dati(5).Trim & "/" & dati(6).Trim)
 					End If
 				End If
 
@@ -783,7 +783,7 @@ Namespace Contabilizzazione
 			If Me.CodicePOD <> "" Then writer.WriteElementString("POD", Me.CodicePOD)
 			' Only "Part" is written. ReadXml still accepts the older "Upa".
 			writer.WriteElementString("Part", CInt(Me.Partecipante))
-			writer.WriteElementString("DataRilievo", Me.DataRilievo.ToUniversalTime.ToShortDateString())
+			writer.WriteElementString("DataRilievo", Me.DataRilievo.ToShortDateString())
 			writer.WriteElementString("AutoreRilievo", Me.AutoreRilievo)
 			writer.WriteElementString("PotenzaInstallataH", Str(Me.PotenzaInstallataH))
 			writer.WriteElementString("PotenzaInstallataC", Str(Me.PotenzaInstallataC))
