@@ -185,6 +185,7 @@ Partial Public Class Condominio
                                     End If
                                 Next
                             Else
+                                lVarieTaratura = Nothing
                                 'Il suffisso del GUID specifica: SX o DX
                                 pErrori.Add(New clErrore(clErrore.E_CATEGORIA.ERRORE, My.Resources.Valvola_non_assegnata, myTerm.GUID & "SX", True))
 
@@ -225,6 +226,7 @@ Partial Public Class Condominio
                                     End If
                                 Next
                             Else
+                                lVarieTaratura = Nothing
                                 'Il suffisso del GUID specifica: SX o DX
                                 pErrori.Add(New clErrore(clErrore.E_CATEGORIA.ERRORE, My.Resources.Valvola_non_assegnata, myTerm.GUID & "DX", True))
                             End If
@@ -248,6 +250,7 @@ Partial Public Class Condominio
                     lDeltaHDispMontante += TerminaleEmissione.PerditaLineare(lDeltaHDispMontanteTMP, lDiam, Me.TMandata) * myMontante.L
                     myMontante.Risultati.G = lDeltaHDispMontanteTMP
                     myMontante.Risultati.H = lDeltaHDispMontante
+                    myMontante.Risultati.Q = lQMontante
 
                     ' lG and lDeltaHColonnaVeloc are running totals over the risers of this
                     ' distribution, and each riser adds its flow and head.
@@ -467,6 +470,7 @@ Partial Public Class Condominio
                                     End If
                                 Next
                             Else
+                                lVarieTaratura = Nothing
                                 'Il suffisso del GUID specifica: SX o DX
                                 pErrori.Add(New clErrore(clErrore.E_CATEGORIA.ERRORE, My.Resources.Valvola_non_assegnata, myTerm.GUID & "SX", True))
                             End If
@@ -503,6 +507,7 @@ Partial Public Class Condominio
                                     End If
                                 Next
                             Else
+                                lVarieTaratura = Nothing
                                 'Il suffisso del GUID specifica: SX o DX
                                 pErrori.Add(New clErrore(clErrore.E_CATEGORIA.ERRORE, My.Resources.Valvola_non_assegnata, myTerm.GUID & "DX", True))
                             End If
