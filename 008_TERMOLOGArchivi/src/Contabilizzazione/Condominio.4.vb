@@ -57,8 +57,9 @@ Partial Public Class Condominio
                         For Each App In Edificio.Appartamenti
                             ' The total spans every building, so each unit's share is relative to
                             ' the whole condominium rather than to its own building.
-                            ' Non-climatised units are included here and set to zero in the final
+                            ' Non-climatised units are left out here and set to zero in the final
                             ' loop.
+                            If App.Tipo = Appartamento.E_TIPO.NON_CLIMATIZZATA Then Continue For
                             QiTot = QiTot + App.QuotaRipartizioneInvolontaria
                         Next
                     Next
