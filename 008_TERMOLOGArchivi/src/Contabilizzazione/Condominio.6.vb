@@ -264,7 +264,6 @@ Namespace Contabilizzazione
             Return d
         End Function
         Public Sub Esporta_CSV(nomefile As String)
-            On Error Resume Next
             Dim sb As New StringBuilder
             Dim out As New StringBuilder
             Dim sep As String = ";"
