@@ -25,7 +25,7 @@ Partial Public Class Condominio
         ' Dropping to zero rows clears any earlier export, so calling this again on the same grid
         ' does not append to old data.
         griglia.RowCount = 0
-        griglia.ColCount = 19
+        griglia.ColCount = 22
 
         'Riempio i titoli extra
         griglia.RowCount += 1
