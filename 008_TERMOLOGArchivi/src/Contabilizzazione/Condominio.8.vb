@@ -24,7 +24,7 @@ Namespace Contabilizzazione
             ' statement.
             On Error Resume Next
             griglia.RowCount = 0
-            griglia.ColCount = 19
+            griglia.ColCount = E_COL.tbout
             ' Row 1 holds the column headers, and data rows start at row 2.
             Dim rigaCorrente As Integer = 1 'Mette Valori  colonne
 
@@ -255,7 +255,7 @@ Namespace Contabilizzazione
                         Appartamento.Tipo = Appartamento.E_TIPO.ABITATO
                         ' Int floors the value, so the variation ranges from -10 to 39.
                         variazione = Int(50 * Rnd() - 10)
-                        Appartamento.Millesimi = sollecitazione + variazione
+                        Appartamento.Millesimi = Math.Max(sollecitazione + variazione, 0)
                         codice_Loc += 1
                         For l = 1 To numLocali
                             Luogo = New Ambiente
@@ -291,7 +291,7 @@ Namespace Contabilizzazione
                 codice_Loc += 1
                 ' The gym's variation ranges from -25 to 24.
                 variazione = Int(50 * Rnd() - 25)
-                Appartamento.Millesimi = sollecitazione + variazione
+                Appartamento.Millesimi = Math.Max(sollecitazione + variazione, 0)
                 'Palestra
                 Luogo = New Ambiente
                 Luogo.Nome = "Palestra comune"
@@ -302,6 +302,7 @@ Namespace Contabilizzazione
                     rad.Codice = String.Format("RAD-{0}", codice.ToString("0"))     'Numeriamo progressivamente tutti i radiatori
                     rad.NumeroElementi = 1
                     Luogo.Radiatori.Add(rad)
+                    codice += 1
                 End If
                 Edificio.Appartamenti.Add(Appartamento)
             Next
@@ -399,7 +400,7 @@ Namespace Contabilizzazione
         ''' EsportaLegge10 hides that column.
         ''' </summary>
         Private Enum E_COL
-            edificio = 1 : ui : luc : nome : cognome : millesimi : piano : interno : scala : locale : radiatore : ripartitore : l : h : p : n : pot : tip : c : kc : kq = 20 : tbin : tbout
+            edificio = 1 : ui : luc : nome : cognome : millesimi : piano : interno : scala : locale : radiatore : ripartitore : l : h : p : n : pot : tip : c : kc : kq : tbin : tbout
         End Enum
 
         ''' <summary>
