@@ -539,14 +539,14 @@ Namespace Contabilizzazione
                     End If
                     ' CDate parses the text with the current culture, the same culture
                     ' ToShortDateString used when the file was written.
-                    pDataCreazione = CDate(sData).ToLocalTime
+                    pDataCreazione = CDate(sData)
                 End If
                 If reader.Name = "DataModifica" Then
                     Dim sData As String = reader.ReadElementString("DataModifica")
                     If sData.Contains(" ") Then
                         sData = sData.Substring(0, sData.IndexOf(" "))
                     End If
-                    pDataModifica = CDate(sData).ToLocalTime
+                    pDataModifica = CDate(sData)
                 End If
                 pAutore = reader.ReadElementString("Autore")
                 pAppartamentiTuttiUguali = CBool(reader.ReadElementString("AppartamentiTuttiUguali"))
@@ -639,8 +639,8 @@ Namespace Contabilizzazione
             writer.WriteElementString("Descrizione", pDescrizione)
             writer.WriteElementString("Immagine", pImmagine)
             writer.WriteElementString("GUID", pGUID)
-            writer.WriteElementString("DataCreazione", pDataCreazione.ToUniversalTime.ToShortDateString)
-            writer.WriteElementString("DataModifica", pDataModifica.ToUniversalTime.ToShortDateString)
+            writer.WriteElementString("DataCreazione", pDataCreazione.ToShortDateString)
+            writer.WriteElementString("DataModifica", pDataModifica.ToShortDateString)
             writer.WriteElementString("Autore", pAutore)
             ' The Boolean is written as "True" or "False", which CBool reads back.
             writer.WriteElementString("AppartamentiTuttiUguali", pAppartamentiTuttiUguali)
