@@ -57,8 +57,8 @@ Namespace Contabilizzazione
                 'Lunghezza non la legge perchè ricavata dai montanti
                 Dim s = reader.ReadElementString()
                 Diametro = reader.ReadElementString()
-                DeltaPDisp = CDbl(reader.ReadElementString())
-                DeltaT = CDbl(reader.ReadElementString())
+                DeltaPDisp = CDbl(Val(reader.ReadElementString()))
+                DeltaT = CDbl(Val(reader.ReadElementString()))
                 ' Val reads a period as the decimal separator whatever the culture, which is how
                 ' Str writes it.
                 CsiTubo = CDbl(Val(reader.ReadElementString()))
