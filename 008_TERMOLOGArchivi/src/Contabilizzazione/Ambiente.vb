@@ -231,6 +231,7 @@ Namespace Contabilizzazione
         ''' </summary>
         Public Shadows Function IndexOf(ByVal _Ambiente As Ambiente) As Integer
             On Error Resume Next
+            If _Ambiente Is Nothing Then Return -1
             For i As Integer = 0 To Me.Count - 1
                 If Me.Item(i).GUID = _Ambiente.GUID Then
                     Return i

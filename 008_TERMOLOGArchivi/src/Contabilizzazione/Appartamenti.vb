@@ -58,6 +58,7 @@ Namespace Contabilizzazione
         ''' </summary>
         Public Shadows Function IndexOf(ByVal _appartamento As Appartamento) As Integer
             On Error Resume Next
+            If _appartamento Is Nothing Then Return -1
             For i As Integer = 0 To Me.Count - 1
                 If Me.Item(i).GUID = _appartamento.GUID Then
                     Return i

@@ -344,6 +344,7 @@ Namespace Contabilizzazione
         ''' </summary>
         Public Overloads Function IndexOf(ByVal _Edificio As Edificio) As Integer
             On Error Resume Next
+            If _Edificio Is Nothing Then Return -1
             For _i As Integer = 0 To Count - 1
                 If Me(_i).GUID = _Edificio.GUID Then
                     Return _i

@@ -71,6 +71,7 @@ Public Class Radiatori
     ''' </summary>
     Public Overloads Function IndexOf(ByVal _Radiatore As TERMOLOG.Archivi.Contabilizzazione.Radiatore) As Integer
         On Error Resume Next
+        If _Radiatore Is Nothing Then Return -1
         For Crt As Integer = 0 To Me.Count - 1
             If Me.Item(Crt).GUID = _Radiatore.GUID Then Return Crt
         Next

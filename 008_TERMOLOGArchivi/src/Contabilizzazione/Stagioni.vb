@@ -44,6 +44,7 @@ Public Class Stagioni
     End Sub
     Public Function IndexOf(ByVal _Stagione As Stagione) As Integer
         On Error Resume Next
+        If _Stagione Is Nothing Then Return -1
         For i% = 0 To Count - 1
             ' Compares GUIDs, not references.
             If Item(i).GUID = _Stagione.GUID Then Return i
