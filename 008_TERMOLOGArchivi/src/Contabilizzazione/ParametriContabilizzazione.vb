@@ -110,7 +110,6 @@ Implements System.Xml.Serialization.IXmlSerializable, System.ICloneable
         Return Nothing
     End Function
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-        On Error Resume Next
         ' If the current element is not RipartizioneSpese, nothing is read and the reader is not
         ' moved.
         If reader.Name = "RipartizioneSpese" Then
@@ -127,7 +126,6 @@ Implements System.Xml.Serialization.IXmlSerializable, System.ICloneable
         End If
     End Sub
     Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-        On Error Resume Next
         writer.WriteStartElement("RipartizioneSpese")
         pDatiGenerali.WriteXml(writer)
         pContabilizzazione.WriteXml(writer)
@@ -138,7 +136,7 @@ Implements System.Xml.Serialization.IXmlSerializable, System.ICloneable
         writer.WriteEndElement()
     End Sub
     ''' <summary>
-    ''' Unlike the other methods, there is no On Error here, so a serialization failure reaches the
+    ''' As in ReadXml and WriteXml, there is no On Error here, so a serialization failure reaches the
     ''' caller.
     ''' </summary>
     Public Function Clone() As Object Implements System.ICloneable.Clone
@@ -164,8 +162,8 @@ Implements System.Xml.Serialization.IXmlSerializable, System.ICloneable
         Dim Qh_v As Double
         Dim Qh_tot As Double
         '
-        If Not Me.DatiGenerali.KAuto Then
-            ' This block runs only when the building's KAuto is False. Generators and fuels below
+        If Me.DatiGenerali.KAuto Then
+            ' This block runs only when the building's KAuto is True. Generators and fuels below
             ' are recomputed only when their own KAuto is True.
             If Me.DatiGenerali.ServizioH Then Qh_cli = Me.DatiGenerali.Qh_cli
             If Me.DatiGenerali.ServizioW Then Qh_acs = Me.DatiGenerali.Qh_acs
