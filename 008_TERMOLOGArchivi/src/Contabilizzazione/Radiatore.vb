@@ -285,8 +285,10 @@ Public Class Radiatore
             MontaggioTestina = CInt(reader.ReadElementString("MontaggioTestina"))
             TestinaInstallataLatoValvola = CBool(reader.ReadElementString("TestinaInstallataLatovalvola"))
             TestinaInstallataSuPareteAdiacente = CBool(reader.ReadElementString("TestinaInstallataSuPareteAdiacente"))
-            AltezzaTestinadaTerra = (reader.ReadElementString("AltezzaTestinadaTerra"))
-            DistanzaTestinaDalRadiatore = (reader.ReadElementString("DistanzaTestinaDalradiatore"))
+            ' These two are written in the writing machine's own culture, so a decimal comma is read
+            ' as a point.
+            AltezzaTestinadaTerra = Val(Replace(reader.ReadElementString("AltezzaTestinadaTerra"), ",", "."))
+            DistanzaTestinaDalRadiatore = Val(Replace(reader.ReadElementString("DistanzaTestinaDalradiatore"), ",", "."))
             PotenzaRadiatore = Val(reader.ReadElementString("PotenzaRadiatore"))
             PotenzaRadiatoreAuto = CBool(reader.ReadElementString("PotenzaRadiatoreAuto"))
             PotenzaTuboValvola = Val(reader.ReadElementString("PotenzaTuboValvola"))
