@@ -9,7 +9,7 @@ Public Class Radiatori
     Implements ICloneable
 
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader)
-        On Error Resume Next
+        On Error GoTo 0
         If reader.Name = "Radiatori" Then
             reader.ReadStartElement("Radiatori")
             ' Each Radiatore.ReadXml must move the reader past its own element, or this loop never
@@ -25,7 +25,7 @@ Public Class Radiatori
         End If
     End Sub
     Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter)
-        On Error Resume Next
+        On Error GoTo 0
 
         writer.WriteStartElement("Radiatori")
         For Index As Integer = 0 To Me.Count - 1
