@@ -69,9 +69,8 @@ Implements System.ICloneable
                 ' dropped.
                 If DataProgrammazione.Contains(" ") Then DataProgrammazione = DataProgrammazione.Substring(0, DataProgrammazione.IndexOf(" "))
                 ' CDate parses in the current culture, which must match the one ToShortDateString
-                ' used when writing. ToLocalTime treats the unspecified parsed value as UTC,
-                ' undoing ToUniversalTime.
-                Me.DataProgrammazione = CDate(DataProgrammazione).ToLocalTime
+                ' used when writing. The date is written and read as a local date.
+                Me.DataProgrammazione = CDate(DataProgrammazione)
             End If
             NumeroSerie = reader.ReadElementString("NumeroSerie")
             ' The file holds the enum's integer value. CType converts that numeric text, and
@@ -102,7 +101,7 @@ Implements System.ICloneable
         writer.WriteElementString("Codice", Codice)
         writer.WriteElementString("Programmazione", Programmazione)
         ' Only the date is written, so the time of programming is lost on reload.
-        writer.WriteElementString("DataProgrammazione", DataProgrammazione.ToUniversalTime.ToShortDateString)
+        writer.WriteElementString("DataProgrammazione", DataProgrammazione.ToShortDateString)
         writer.WriteElementString("NumeroSerie", NumeroSerie)
         writer.WriteElementString("SensoriTemperatura", SensoriTemperatura)
         writer.WriteElementString("Lettura", Lettura)
