@@ -441,9 +441,9 @@ Namespace Contabilizzazione
         End Sub
 
         Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            ' Any failing write is skipped and the next ones still run, so a failure can leave a
-            ' partial element.
-            On Error Resume Next
+            ' Any failing write raises its error to the caller, so a failed save is not reported
+            ' as done.
+            On Error GoTo 0
 
             writer.WriteStartElement("RipartizioneSpese_DatiGenerali")
 
