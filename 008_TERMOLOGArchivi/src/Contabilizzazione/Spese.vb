@@ -72,9 +72,8 @@ Namespace Contabilizzazione
         End Property
 
         Public Sub ReadXml(reader As XmlReader)
-            ' If a read fails, execution skips to the next statement, so that field keeps its
-            ' previous value.
-            On Error Resume Next
+            ' If a read fails, the error is passed on to the caller.
+            On Error GoTo 0
             ' When the reader is not on a Spese element, nothing is read.
             If reader.Name = "Spese" Then
 
