@@ -286,10 +286,10 @@ Namespace Contabilizzazione
             If reader.Name = "DataDal" Then
                 ' The date is parsed with CDate, so it must be in a form the current culture
                 ' accepts.
-                pDataDal = CDate(reader.ReadElementString("DataDal")).ToLocalTime
+                pDataDal = CDate(reader.ReadElementString("DataDal"))
             End If
 
-            If reader.Name = "DataAl" Then pDataAl = CDate(reader.ReadElementString("DataAl")).ToLocalTime
+            If reader.Name = "DataAl" Then pDataAl = CDate(reader.ReadElementString("DataAl"))
 
             pContatoreCentralizzatoH.ReadXml(reader)
             pContatoreCentralizzatoW.ReadXml(reader)
@@ -326,10 +326,10 @@ Namespace Contabilizzazione
             writer.WriteElementString("Nome", pNome)
             writer.WriteElementString("GUID", pGUID)
             writer.WriteElementString("Note", pNote)
-            ' Only the short date in the current culture's format is written. The time of day is
-            ' dropped.
-            writer.WriteElementString("DataDal", pDataDal.ToUniversalTime.ToShortDateString)
-            writer.WriteElementString("DataAl", pDataAl.ToUniversalTime.ToShortDateString)
+            ' Only the local short date in the current culture's format is written. The time of
+            ' day is dropped.
+            writer.WriteElementString("DataDal", pDataDal.ToShortDateString)
+            writer.WriteElementString("DataAl", pDataAl.ToShortDateString)
 
 
             pContatoreCentralizzatoH.WriteXml(writer)
@@ -1022,7 +1022,7 @@ Namespace Contabilizzazione
                                 End If
                                 Edificio.QccCle += appart.Q_ui_cle
                             Case Appartamento.E_TIPO_CONTABILIZZAZIONE_C.NESSUNO
-                                appart.Q_ui_cle = appart.Q_ui_cle
+                                appart.Q_ui_cle = appart.QclevolTeorico
                         End Select
 
                         Select Case appart.TipoContabilizzazioneV
@@ -1068,7 +1068,7 @@ Namespace Contabilizzazione
                         Edificio.Qclidisaggls = Edificio.Qclidels + Me.Contabilizzazione.qclisls + Me.Contabilizzazione.qclidpls + Me.Contabilizzazione.qclidcls
                         Edificio.fHStarInv = ((Edificio.QclidisIn_teorico - Edificio.Qclidisaggls) * Edificio.GetFxInvTab(Edificio.prospetto7) + Edificio.Qclidisaggls) / Edificio.QclidisIn_teorico
                     Else
-                        Edificio.fHStarInv = Edificio.Qclidisls_teorico / Edificio.Qclisysout
+                        Edificio.fHStarInv = Edificio.Qclidisls_teorico / Edificio.QclidisIn_teorico
                     End If
 
 
@@ -1454,7 +1454,7 @@ Namespace Contabilizzazione
             End If
             If Q_gn_cle_tot = 0 Then
                 For Each ve As VettoreEnergetico In Me.VettoriEnergetici
-                    If ve.ServizioC Then Q_gn_cle_tot += ve.Qve_cle
+                    If ve.ServizioC Then Q_gn_cle_tot += ve.Qve_cle * ve.PCI
                 Next
             End If
             If Q_gn_ve_tot = 0 Then
