@@ -449,9 +449,12 @@ Public Class ctrAppartamento
             ' building.
             Dim tmp = DirectCast(cmbEdificio.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva = Edificio.GUID
             If tmp = False Then
-                unCondominio.Edifici.Find(DirectCast(cmbEdificio.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva).Appartamenti.Add(Appartamento)
-                unCondominio.Edifici.Find(Edificio.GUID).Appartamenti.Remove(Appartamento)
-                Edificio = unCondominio.Edifici.Find(DirectCast(cmbEdificio.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva)
+                Dim nuovoEdificio = unCondominio.Edifici.Find(DirectCast(cmbEdificio.SelectedItem, clElementoComboInfoAggiuntiva).InfoAggiuntiva)
+                If nuovoEdificio IsNot Nothing Then
+                    nuovoEdificio.Appartamenti.Add(Appartamento)
+                    unCondominio.Edifici.Find(Edificio.GUID).Appartamenti.Remove(Appartamento)
+                    Edificio = nuovoEdificio
+                End If
             End If
             .Partecipante = cmbPartecipa.SelectedIndex
         End With
