@@ -88,10 +88,10 @@ Namespace DIAGNOSI
             reader.ReadStartElement("Bolletta")
 
             GUID = reader.ReadElementString("GUID")
-            ' Dates are written and read in UTC mode, so both sides must keep the same mode to
-            ' round-trip.
-            Dal = XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Utc)
-            Al = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Utc)
+            ' Dates are written in UTC mode and read back as local time, so a local date
+            ' round-trips.
+            Dal = XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Local)
+            Al = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Local)
 
             If reader.Name = "bi" Then
                 FasciaBiOraria = reader.ReadElementString("bi")
@@ -226,6 +226,8 @@ Namespace DIAGNOSI
         GUID = System.Guid.NewGuid.ToString
         Dal = da
         Al = a
+        Consumo1 = _consumo
+        Costo1 = _costo
         PercACS = 0
         PercRISC = 100
         PercRAFF = 0

@@ -483,10 +483,10 @@ Namespace DIAGNOSI
             If reader.Name = "Consumo" Then
                 reader.ReadStartElement("Consumo")
                 pGUID = reader.ReadElementString("GUID")
-                ' Dates are read in UTC mode to mirror WriteXml, so the Date values round-trip
-                ' unchanged.
-                pDal = (XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Utc))
-                pAl = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Utc)
+                ' Dates are written in UTC mode and read back as local time, so a local date
+                ' round-trips.
+                pDal = (XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Local))
+                pAl = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Local)
                 pRiferimento = reader.ReadElementString("Riferimento")
                 pCosto = Val(reader.ReadElementString("Costo"))
                 pConsumo = Val(reader.ReadElementString("Consumo"))
