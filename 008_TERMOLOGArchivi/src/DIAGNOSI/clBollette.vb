@@ -596,6 +596,10 @@ Public Class clBollette
             consumoTotale += Item(I).Consumo
             costoTotale += Item(I).Costo
         Next
+        If numAnni > 0 Then
+            costoMedioAnnuale = CSng(costoTotale / numAnni)
+            consumoMedioAnnuale = CSng(consumoTotale / numAnni)
+        End If
     End Sub
 
 #Region "IClonable"
