@@ -370,10 +370,18 @@ Namespace DIAGNOSI
   Public Shared Sub AllineaDatiClimatici(diagnosimaster As clDiagnosi, folder As String)
     On Error Resume Next
 
-    ' Only files named diagnosi.*.xml directly in this folder are updated. Each one is loaded and
-    ' saved back in full.
+    ' Only files named diagnosi.*.xml directly in this folder are updated. Each one that parses as
+    ' well-formed XML is loaded and saved back in full; the others are left untouched.
     Dim listadiagnosifiles() As String = Directory.GetFiles(folder, "diagnosi.*.xml", SearchOption.TopDirectoryOnly)
     For Each nomediagnosi As String In listadiagnosifiles
+      Err.Clear()
+      Dim verifica As New XmlDocument
+      verifica.XmlResolver = Nothing
+      verifica.Load(nomediagnosi)
+      If Err.Number <> 0 Then
+        Err.Clear()
+        Continue For
+      End If
       Dim diagnosi As New clDiagnosi
       diagnosi.Carica(nomediagnosi)
       ' The master's own file is matched by GUID and left untouched.
