@@ -147,35 +147,40 @@ Namespace DIAGNOSI
       MyBase.New()
     End Sub
     Public Sub Save(ByVal nf As String)
-      On Error Resume Next
       Dim file As StreamWriter
       Dim w As XmlTextWriter
 
       file = New StreamWriter(nf)
-
-      w = New XmlTextWriter(file)
-      WriteXml(w)
-      w.Close()
-
-      file.Close()
+      Try
+        w = New XmlTextWriter(file)
+        WriteXml(w)
+        w.Close()
+      Finally
+        file.Close()
+      End Try
     End Sub
     Public Sub Load(ByVal nf As String)
-      On Error Resume Next
       Dim fileReader As StreamReader
       Dim w As XmlTextReader
 
       If File.Exists(nf) = False Then Exit Sub
 
       fileReader = New StreamReader(nf)
-
-      w = New XmlTextReader(fileReader)
-      w.XmlResolver = Nothing
-      ' Relies on the file starting at the root "igs" element, as Save writes it.
-      If w.Name = "" Then w.Read()
-      ReadXml(w)
-      w.Close()
-
-      fileReader.Close()
+      Dim n0 As Integer = Count
+      Try
+        w = New XmlTextReader(fileReader)
+        w.XmlResolver = Nothing
+        ' Relies on the file starting at the root "igs" element, as Save writes it.
+        If w.Name = "" Then w.Read()
+        ReadXml(w)
+        If w.ReadState = ReadState.Error Then Throw New XmlException("Formato file non valido: " & nf)
+        w.Close()
+      Catch
+        RemoveRange(n0, Count - n0)
+        Throw
+      Finally
+        fileReader.Close()
+      End Try
     End Sub
 
     Public Function Clone() As Object Implements System.ICloneable.Clone
