@@ -21,9 +21,8 @@ Namespace DIAGNOSI
       MyBase.New()
     End Sub
     Public Sub Save(ByVal nf As String)
-      ' Any error is ignored, so a failed save can leave a partial or missing file and raises
-      ' nothing.
-      On Error Resume Next
+      ' Any error is raised to the caller, and a failed save can leave a partial or missing file.
+      On Error GoTo 0
       Dim file As StreamWriter
       Dim w As XmlTextWriter
 
@@ -130,8 +129,7 @@ Namespace DIAGNOSI
       name = reader.Name
       ' Both "t" and "ta" are accepted here, but only "t" is written.
       If name = "t" OrElse name = "ta" Then
-        ' 999 marks a missing TInl. WriteXml leaves TInl out when it is 0, so a stored 0 reads
-        ' back as 999.
+        ' 999 marks a missing TInl.
         TInl = 999
         ' MoveToAttribute moves the reader onto the attribute. MoveToElement must follow so the
         ' name and node-type checks below see the element again.
@@ -156,11 +154,9 @@ Namespace DIAGNOSI
       On Error Resume Next
       writer.WriteStartElement("t")
 
-      If TInl <> 0 Then
-        ' Str always uses a period and puts a leading space before non-negative numbers: Str(21.5)
-        ' is " 21.5", trimmed to "21.5". Val reads it back whatever the locale.
-        writer.WriteAttributeString("TInl", Str(TInl).Trim())
-      End If
+      ' Str always uses a period and puts a leading space before non-negative numbers: Str(21.5)
+      ' is " 21.5", trimmed to "21.5". Val reads it back whatever the locale.
+      writer.WriteAttributeString("TInl", Str(TInl).Trim())
 
       writer.WriteEndElement()
 
