@@ -447,28 +447,29 @@ Public Class clWindows : Inherits List(Of clWindow) : Implements ICloneable
 
 
     Public Sub Save(nf As String)
-        On Error Resume Next
 
-        Dim dest As New System.IO.StreamWriter(nf)
-        Dim wr As New XmlTextWriter(dest)
-        WriteXml(wr)
-        wr.Close()
-        dest.Close()
+        Using dest As New System.IO.StreamWriter(nf)
+            Dim wr As New XmlTextWriter(dest)
+            WriteXml(wr)
+            wr.Close()
+            dest.Close()
+        End Using
 
     End Sub
 
     Public Sub Load(nf As String)
-        On Error Resume Next
         ' A missing file leaves the list and its settings unchanged.
         If Not System.IO.File.Exists(nf) Then Exit Sub
 
-        Dim src As New System.IO.StreamReader(nf)
-        Dim rd As New Xml.XmlTextReader(src)
-        ' Positions the reader on the first node, since a new reader has not read anything yet.
-        If rd.Name = "" Then rd.Read()
-        ReadXml(rd)
-        rd.Close()
-        src.Close()
+        Using src As New System.IO.StreamReader(nf)
+            Dim rd As New Xml.XmlTextReader(src)
+            ' Positions the reader on the first node, since a new reader has not read anything yet.
+            If rd.Name = "" Then rd.Read()
+            ReadXml(rd)
+            If rd.ReadState = ReadState.Error Then Throw New XmlException("Formato file non valido: " & nf)
+            rd.Close()
+            src.Close()
+        End Using
 
     End Sub
 
