@@ -275,8 +275,8 @@ Namespace DIAGNOSI
 
         ' 2. carica la data nella step 1 e controlla se è OK
         Dim ritornare As Date
-        ' TryParse follows the current culture. The split below reads the parts as day/month/year.
-        If Date.TryParse(data, ritornare) Then
+        ' TryParseExact reads dd/MM/yyyy in any culture. The split below reads the parts as day/month/year.
+        If Date.TryParseExact(data, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, ritornare) Then
             ' 2.1 se è OK, ritorna quella
             Return ritornare
         End If
@@ -458,7 +458,7 @@ Namespace DIAGNOSI
         ' Order r,g,b,a matches the "c" branch of ReadXml.
         Dim Par As String = String.Format("{0},{1},{2},{3}", Colore.R.ToString, Colore.G.ToString, Colore.B.ToString, Colore.A.ToString)
         writer.WriteElementString("c", Par)
-        If Usato Then writer.WriteElementString("u", Me.Usato)
+        writer.WriteElementString("u", Me.Usato.ToString)
         writer.WriteEndElement()
     End Sub
 
