@@ -297,7 +297,7 @@ Public Class clSchedulingCalcolo
                         Return 0.5
                     Case h >= 15 And h <= 17
                         Return 0.2
-                    Case h >= 18 And h <= 21
+                    Case h = 18 Or h = 21
                         Return 0.5
                     Case h = 19 Or h = 20
                         Return 0.8
@@ -599,7 +599,7 @@ Public Class clSchedulingCalcolo
                 mOn1.Gint = 3 * 8
                 Dim mOff1 As New clMoisture
                 mOff1.Gint = 8.101851851851852E-07 'kg per secondo
-                CreaMoisture(mOff1.Gint, mOn1.Gint)
+                CreaMoisture(mOn1.Gint, mOff1.Gint)
             Case E_TIPO_CALCOLO.TemperaturaImmissioneAria
                 CreaInletAirTemp(999, 999)
         End Select
@@ -1189,7 +1189,7 @@ Public Class clSchedulingCalcolo
             ' GetAttribute returns Nothing for a missing attribute, and Nothing compares equal to
             ' "" in VB, so an absent k3 makes the maximum equal to the minimum.
             If test <> "" Then
-                IControlloMax = CType(test, Double)
+                IControlloMax = Val(test)
             Else
                 IControlloMax = IControlloMin
             End If
@@ -1215,9 +1215,9 @@ Public Class clSchedulingCalcolo
             If np > 0 Then
                 Presenze = New List(Of clSchedulingPresenza)
             Else
-                ' np = 0 leaves Presenze as Nothing, not as an empty list. Value and Presente then
+                ' np = 0 leaves Presenze as an empty list. Value and Presente then
                 ' return 0, and WriteXml writes np = 0 again.
-                Presenze = Nothing
+                Presenze = New List(Of clSchedulingPresenza)
             End If
 
             ' MoveToAttribute leaves the reader on an attribute, and ReadStartElement needs the
@@ -1288,6 +1288,7 @@ Public Class clSchedulingCalcolo
         End If
 
         If IControlloMin = 0 Then
+            writer.WriteAttributeString("k2", "0")
         Else
             writer.WriteAttributeString("k2", Str(IControlloMin).Trim)
         End If
@@ -1304,8 +1305,8 @@ Public Class clSchedulingCalcolo
         End If
 
         writer.WriteAttributeString("k5", CInt(Controllo))
-        ' Nothing is written as np = 0 with no children. An empty list is not handled this way.
-        If Me.Presenze Is Nothing Then
+        ' Nothing or an empty list is written as np = 0 with no children.
+        If Me.Presenze Is Nothing OrElse Me.Presenze.Count = 0 Then
             writer.WriteAttributeString("np", "0")
         Else
             ' condensa
