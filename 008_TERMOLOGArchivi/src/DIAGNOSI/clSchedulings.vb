@@ -110,15 +110,17 @@ Public Class clSchedulings
 
 
     ''' <summary>
-    ''' An existing file is overwritten, and errors are swallowed.
+    ''' An existing file is overwritten, and errors are passed to the caller.
     ''' </summary>
     Public Sub Save(nf As String)
-        On Error Resume Next
         Dim sw As New StreamWriter(nf)
-        Dim xmlTextWrite As New XmlTextWriter(sw)
-        WriteXml(xmlTextWrite)
-        xmlTextWrite.Close()
-        sw.Close()
+        Try
+            Dim xmlTextWrite As New XmlTextWriter(sw)
+            WriteXml(xmlTextWrite)
+            xmlTextWrite.Close()
+        Finally
+            sw.Close()
+        End Try
     End Sub
     Public Sub Load(nf As String)
         On Error Resume Next
@@ -273,7 +275,7 @@ Public Class clSchedulings
         'stagionale
         Tinv1 = Tinv - 2
         Tinv2 = 999
-        Traff1 = 26
+        Traff1 = Traff
         Traff2 = 999
 
         sc = New clScheduling(destinazione)
