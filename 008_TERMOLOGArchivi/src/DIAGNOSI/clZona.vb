@@ -917,8 +917,8 @@ Public Class clZona
         ' day.
         Dim isDay As Boolean = IIf(quando = E_52016_QUANDO.day OrElse _
                                    quando = E_52016_QUANDO.night, True, False)
-        Dim dayStart As Integer = 6
-        Dim dayEnd As Integer = 22
+        Dim dayStart As Integer = Me.dayStart
+        Dim dayEnd As Integer = Me.dayEnd
 
         Select Case quando
             Case E_52016_QUANDO.day, E_52016_QUANDO.night
@@ -956,7 +956,7 @@ Public Class clZona
 
             Select Case quando
                 Case E_52016_QUANDO.day
-                    ' day keeps hours 6 to 22 inclusive and night keeps the rest. The set-point
+                    ' day keeps hours dayStart to dayEnd inclusive and night keeps the rest. The set-point
                     ' maximum above is taken before this filter, over all 24 hours.
                     If i < dayStart OrElse i > dayEnd Then Continue For
 
