@@ -18,7 +18,7 @@ Namespace DIAGNOSI
         End Function
 
         Public Sub ReadXml(ByVal reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-            On Error Resume Next
+            On Error GoTo 0
             If reader.Name = "Zone" Then
                 reader.ReadStartElement("Zone")
                 ' Each clZona.ReadXml must consume its whole Zona element, or this loop never
@@ -37,7 +37,7 @@ Namespace DIAGNOSI
         End Sub
 
         Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             writer.WriteStartElement("Zone")
             For i As Integer = 0 To Me.Count - 1
                 Me(i).WriteXml(writer)
