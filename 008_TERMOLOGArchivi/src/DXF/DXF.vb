@@ -60,8 +60,9 @@ Namespace DXF
                         End If
                     End If
 
-                    ' The font is built in pixels at the text height and rescaled below. For
-                    ' example, Height 2.5 with Scala 40 gives a 100 px font.
+                    ' The font is built in pixels at the text height and rebuilt below in points,
+                    ' the unit of the collector's texts and of a reloaded background. For example,
+                    ' Height 2.5 with Scala 40 gives a 100 pt font.
                     Dim Ft As New System.Drawing.Font(t.Style.FontFamily, t.Height, Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Pixel)
 
                     Dim nt As New TestoDXF
@@ -101,6 +102,7 @@ Namespace DXF
                             nt.AllineaV = StringAlignment.Near
                     End Select
                     nt.Font = New System.Drawing.Font(Ft.Name, Ft.Size * Scala, Ft.Style)
+                    Ft.Dispose()
                     nt.Testo = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(t.SimplifiedText, True)
                     ListaTesti.Add(nt)
                 End If
@@ -218,11 +220,11 @@ Namespace DXF
                         For j As Integer = 0 To 3
                             ' A non-positive extrusion Z means the entity is seen from below, so X
                             ' is mirrored. For example, X = 10, cx = 2 and scala = 0.5 gives 4, or
-                            ' -4 when mirrored.
+                            ' -6 when mirrored.
                             If pl.ZAxis.Z > 0 Then
                                 p = New PointF(pl.Vertices(j).X * scala - cx * scala, pl.Vertices(j).Y * scala - cy * scala)
                             Else
-                                p = New PointF(-(pl.Vertices(j).X * scala - cx * scala), pl.Vertices(j).Y * scala - cy * scala)
+                                p = New PointF(-pl.Vertices(j).X * scala - cx * scala, pl.Vertices(j).Y * scala - cy * scala)
                             End If
                             spline.Add(p)
                         Next j
@@ -233,7 +235,7 @@ Namespace DXF
                             If plw.ZAxis.Z > 0 Then
                                 p = New PointF(plw.Vertices(j).X * scala - cx * scala, plw.Vertices(j).Y * scala - cy * scala)
                             Else
-                                p = New PointF(-(plw.Vertices(j).X * scala - cx * scala), plw.Vertices(j).Y * scala - cy * scala)
+                                p = New PointF(-plw.Vertices(j).X * scala - cx * scala, plw.Vertices(j).Y * scala - cy * scala)
                             End If
                             spline.Add(p)
                         Next j
@@ -379,7 +381,7 @@ Namespace DXF
                             If plw.ZAxis.Z > 0 Then
                                 p.Add(New Point2D(plw.Vertices(j).X * scala - cX * scala, plw.Vertices(j).Y * scala - cY * scala))
                             Else
-                                p.Add(New Point2D(-(plw.Vertices(j).X * scala - cX * scala), plw.Vertices(j).Y * scala - cY * scala))
+                                p.Add(New Point2D(-plw.Vertices(j).X * scala - cX * scala, plw.Vertices(j).Y * scala - cY * scala))
                             End If
                         Next
                         spline.Add(p)
@@ -467,16 +469,16 @@ Namespace DXF
                         ' spaced evenly around the circle.
                         Dim inc As Single = (Math.PI * 2) / 16
                         For j = 1 To 16
-                            x = c.Radius * scala * Math.Cos(rad)
-                            y = c.Radius * scala * Math.Sin(rad)
+                            x = c.Radius * Math.Cos(rad)
+                            y = c.Radius * Math.Sin(rad)
                             p.Add(New Point2D((c.Center.X - cX + x) * scala, (c.Center.Y - cY + y) * scala))
                             rad += inc
                         Next
                         ' The first point at angle 0 is added again, so each circle yields 17
                         ' points and the polygon is explicitly closed.
                         rad = 0
-                        x = c.Radius * scala * Math.Cos(rad)
-                        y = c.Radius * scala * Math.Sin(rad)
+                        x = c.Radius * Math.Cos(rad)
+                        y = c.Radius * Math.Sin(rad)
                         p.Add(New Point2D((c.Center.X - cX + x) * scala, (c.Center.Y - cY + y) * scala))
                         spline.Add(p)
                     Case "TEXT"

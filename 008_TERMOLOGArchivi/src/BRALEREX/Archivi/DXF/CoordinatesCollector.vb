@@ -276,6 +276,7 @@ On Error Resume Next
         End Select
 
         sgr.Font = New Font(f.Name, f.Size * p_scala, f.Style)
+        f.Dispose()
         sgr.Testo = Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Entity.SimplifiedText, True)
         ListaTesti.Add(sgr)
 
