@@ -171,6 +171,9 @@ Public Class LayerDXF
         myNuovo.NomeDXF = NomeDXF
         myNuovo.Bloccato = Bloccato
         myNuovo.Descrizione = Descrizione
+        myNuovo.Posizione = Posizione
+        myNuovo.Selezionabile = Selezionabile
+        myNuovo.FromDXF = FromDXF
         Return myNuovo
     End Function
 
@@ -215,7 +218,7 @@ Public Class LayerDXF
     Public Sub WriteXml(writer As XmlWriter)
         On Error Resume Next
         writer.WriteStartElement("Layer")
-        ' Empty strings and False booleans are not written. On reading, a missing element leaves
+        ' Empty strings and False booleans, except pSnappa, are not written. On reading, a missing element leaves
         ' the property at its current value.
         If Nome <> "" Then writer.WriteElementString("Nome", Nome)
         If Visibile = True Then writer.WriteElementString("pVisibile", Visibile)
@@ -224,7 +227,7 @@ Public Class LayerDXF
         If NomeDXF <> "" Then writer.WriteElementString("pNomeDXF", NomeDXF)
         If Protetto = True Then writer.WriteElementString("pProtetto", Protetto)
         If FromDXF = True Then writer.WriteElementString("pFromDXF", FromDXF)
-        If Snap = True Then writer.WriteElementString("pSnappa", Snap)
+        writer.WriteElementString("pSnappa", Snap)
         If GUID <> "" Then writer.WriteElementString("GUID", GUID)
         If Descrizione <> "" Then writer.WriteElementString("Descrizione", Descrizione)
         ' Selezionabile is always written. The True default on reading only applies to XML without
