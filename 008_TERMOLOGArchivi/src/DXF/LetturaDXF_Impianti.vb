@@ -154,7 +154,7 @@ Public Class SfondoDXFImpianti
             ' Entries named either Testi or Testo are accepted, and WriteXml writes Testo.
             If reader.Name = "Testi" Then lStr = "Testi" Else lStr = "Testo"
 
-            While reader.Name = lStr
+            While reader.Name = lStr AndAlso reader.NodeType = System.Xml.XmlNodeType.Element
                 Dim iTesto As New TestoDXF
 
                 reader.ReadStartElement(lStr) 'leggo senza ReadElementString perché mi ritrovo con l'errore dopo che s'è letto nodo di coordinate penso perché legge in anticipo... questo evita l'errore

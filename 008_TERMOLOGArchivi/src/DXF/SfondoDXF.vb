@@ -862,7 +862,7 @@ Optional CentraNellOrigine As Boolean = False)
                     Testi = "Testo"
                 End If
                 Dim fo As New Font("Arial", 8)
-                While reader.Name = Testi
+                While reader.Name = Testi AndAlso reader.NodeType = Xml.XmlNodeType.Element
                     Dim L As New CoordinatesCollector.TestoDXF
                     reader.ReadStartElement(Testi)
                     If reader.Name = "A" Or reader.Name = "ColoreA" Then
