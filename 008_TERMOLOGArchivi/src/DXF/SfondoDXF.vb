@@ -263,7 +263,7 @@ Namespace DXF
                 Next j
 
                 ' Without copying, the rebuilt texts replace the whole list.
-                If faicopia = False Then ListTesti.Clear()
+                If faicopia = False Then ListTesti.Clear() Else ListTesti.RemoveRange(i2, ListTesti.Count - i2)
                 ListTesti.AddRange(ListaTestiNew.ToArray)
             End If
         End Sub
@@ -287,8 +287,9 @@ Namespace DXF
                 Dim dx2 As Double = xc - DeltaXBMP
                 Dim dy2 As Double = yc - DeltayBMP
 
-                Dim x_ As Double = dx2 * Math.Cos(angolo) + dy2 * Math.Sin(angolo)
-                Dim y_ As Double = -dx2 * Math.Sin(angolo) + dy2 * Math.Cos(angolo)
+                Dim rad As Double = angolo * Math.PI / 180
+                Dim x_ As Double = dx2 * Math.Cos(rad) + dy2 * Math.Sin(rad)
+                Dim y_ As Double = -dx2 * Math.Sin(rad) + dy2 * Math.Cos(rad)
 
                 DeltaXBMP = xc + x_
                 DeltayBMP = yc + y_
@@ -358,7 +359,7 @@ Namespace DXF
                     ListaTestiNew.Add(t)
                 Next j
 
-                If faicopia = False Then ListTesti.Clear()
+                If faicopia = False Then ListTesti.Clear() Else ListTesti.RemoveRange(i2, ListTesti.Count - i2)
                 ListTesti.AddRange(ListaTestiNew.ToArray)
             End If
         End Sub
@@ -450,7 +451,7 @@ Namespace DXF
                     ListaTestiNew.Add(t)
                 Next
 
-                If faicopia = False Then ListTesti.Clear()
+                If faicopia = False Then ListTesti.Clear() Else ListTesti.RemoveRange(i2, ListTesti.Count - i2)
                 ListTesti.AddRange(ListaTestiNew.ToArray)
 
             End If
@@ -530,7 +531,7 @@ Namespace DXF
             For j As Integer = 0 To Me.ListaLinee.Length - 1
                 'se trova il layer lo carica come elemento
                 'vivo
-                If Me.ListaLinee(j).Layer.Equals(layer, StringComparison.CurrentCultureIgnoreCase) = False Then nuovalista.Add(Me.ListaLinee(j))
+                If String.Equals(Me.ListaLinee(j).Layer, layer, StringComparison.CurrentCultureIgnoreCase) = False Then nuovalista.Add(Me.ListaLinee(j))
                 'altrimenti non lo carica non lo salva e gli elementi ,
                 'vivi successivi saliranno di grado, come si dice,
             Next
@@ -1104,7 +1105,6 @@ Optional CentraNellOrigine As Boolean = False)
                 If l.Visibile = True Then p_ListaTemp.Add(l.Nome)
                 l = Nothing
             Next
-            p_ListaTemp.Clear()
         End Sub
 
         Public Sub PopLayers()
@@ -1113,15 +1113,15 @@ Optional CentraNellOrigine As Boolean = False)
             If p_ListaTemp.Count = 0 Then Exit Sub
             For j As Integer = 0 To ListaLayerDXF.Count - 1
                 Dim l = ListaLayerDXF(j)
-                If l.Nome = p_ListaTemp(j) Then l.Visibile = True Else l.Visibile = False
+                If p_ListaTemp.Contains(l.Nome) Then l.Visibile = True Else l.Visibile = False
                 l = Nothing
             Next
         End Sub
 
         ''' <summary>
         ''' Gives an independent copy: lines and texts are rebuilt and fonts cloned. p_nomefile is
-        ''' set to FileName, the path inside the temporary folder. Visibile, DeltaXBMP, DeltayBMP
-        ''' and GUID are not copied, so the clone keeps its constructor values and a new GUID.
+        ''' set to FileName, the path inside the temporary folder. Visibile and GUID are not
+        ''' copied, so the clone keeps its constructor values and a new GUID.
         ''' </summary>
         Public Function Clone() As Object Implements System.ICloneable.Clone
             On Error Resume Next
@@ -1136,6 +1136,8 @@ Optional CentraNellOrigine As Boolean = False)
             nuovosfondo.IsBMP = Me.IsBMP
             nuovosfondo.BMPSize = Me.BMPSize
             nuovosfondo.ScalaBMP = Me.ScalaBMP
+            nuovosfondo.DeltaXBMP = Me.DeltaXBMP
+            nuovosfondo.DeltayBMP = Me.DeltayBMP
 
             nuovosfondo.ListaLayerDXF = New List(Of LayerDXF)
 
