@@ -381,6 +381,7 @@ Public Class DrawOpaca
             If Me.Distanziatore Then
                 Dim s As Single = 8
                 x = XX1
+                i = 0
                 For Each m As Materiale In Materiali
                     i += 1
                     ' se ho una anima d'aria nn disegno

@@ -80,6 +80,7 @@ Public Class DrawOpacaEnh
         If _opaca Is Nothing Then
             Exit Sub
         End If
+        Struttura = New Opaca
         Struttura.FromXML(_opaca.ToXML)
     End Sub
     ''' <summary>
@@ -336,6 +337,7 @@ Public Class DrawOpacaEnh
             If Distanziatore Then
 
                 OxI = OxPlot
+                id = 0
                 For Each Stratotto In Struttura.Materiali
                     id += 1
                     If Not NoFill Or (EvidenzaStratoNumero <> 0 And id = EvidenzaStratoNumero) Then
@@ -694,9 +696,9 @@ Public Class DrawOpacaEnh
                 x = Spessore * 2
 
                 ' For u the shaft starts 20 px below the bottom face and the tip ends 60 px above
-                ' the top face. Otherwise the shaft starts dim2 + 20 px above the top face and the
-                ' tip ends 60 px below it. Example: with dim2 of 120 the shaft starts 140 px above
-                ' and the tip lies inside the drawing.
+                ' the top face. Otherwise the shaft starts 20 px above the top face and the
+                ' tip ends 60 px below the bottom face. Example: with dim2 of 120 the shaft starts
+                ' 20 px above and the tip lies 180 px below the top face.
                 If u Then
                     OxFreccia = OxPlot + dim1 / 2 - y / 2
                     OyFreccia = OyI + dim2 + Spessore
@@ -709,7 +711,7 @@ Public Class DrawOpacaEnh
                     vrtx(6) = New Point(OxFreccia + y, OyFreccia)
                 Else
                     OxFreccia = OxPlot + dim1 / 2 - y / 2
-                    OyFreccia = OyI - dim2 - Spessore
+                    OyFreccia = OyI - Spessore
                     vrtx(0) = New Point(OxFreccia, OyFreccia)
                     vrtx(1) = New Point(OxFreccia, OyFreccia + LunghezzaFreccia)
                     vrtx(2) = New Point(OxFreccia - x, OyFreccia + LunghezzaFreccia)
@@ -1043,6 +1045,7 @@ Public Class DrawOpacaEnh
             If Distanziatore Then
 
                 OxI = OxPlot
+                id = 0
                 For Each Stratotto In Struttura.Materiali
                     id += 1
                     If Not NoFill Or (EvidenzaStratoNumero <> 0 And id = EvidenzaStratoNumero) Then
@@ -1356,7 +1359,7 @@ Public Class DrawOpacaEnh
                     vrtx(6) = New Point(OxFreccia + y, OyFreccia)
                 Else
                     OxFreccia = OxPlot + dim1 / 2 - y / 2
-                    OyFreccia = OyI - dim2 - Spessore
+                    OyFreccia = OyI - Spessore
                     vrtx(0) = New Point(OxFreccia, OyFreccia)
                     vrtx(1) = New Point(OxFreccia, OyFreccia + LunghezzaFreccia)
                     vrtx(2) = New Point(OxFreccia - x, OyFreccia + LunghezzaFreccia)
@@ -2024,6 +2027,7 @@ Public Class DrawOpacaEnh
                     xx = ox
                     yy = oy + h / 2
                     dimy = 1
+                    numy = 60
                 Else
                     xx = ox + l / 2
                     yy = oy
