@@ -233,11 +233,15 @@ Public Class DrawTemperatura
 		Stringa.FormatFlags = StringFormatFlags.DirectionVertical
 
 
+		Dim Carattere As New Font("tahoma", 6)
 		If Sopra = True Then
-			Canvas.DrawString(Valore, New Font("tahoma", 6), Brushes.White, x, y - b - d / 2, Stringa)
+			Canvas.DrawString(Valore, Carattere, Brushes.White, x, y - b - d / 2, Stringa)
 		Else
-			Canvas.DrawString(Valore, New Font("tahoma", 6), Brushes.White, x, y + b + d / 2, Stringa)
+			Canvas.DrawString(Valore, Carattere, Brushes.White, x, y + b + d / 2, Stringa)
 		End If
+
+		Carattere.Dispose()
+		Stringa.Dispose()
 
 	End Sub
 
@@ -397,8 +401,8 @@ Public Class DrawTemperatura
 
 			y += Strati(Strati.Count - 1).SpessoreInmm * Scala
 
-			P1 = New Point(x - (Strati(Strati.Count - 1).Temperatura - TMin) * m, y)
-			P2 = New Point(x - (Strati(Strati.Count - 1).Temperatura - TMin) * m, y + b * Scala / 2)
+			P1 = New Point(Ox0 + H - (Strati(Strati.Count - 1).Temperatura - TMin) * m, y)
+			P2 = New Point(Ox0 + H - (Strati(Strati.Count - 1).Temperatura - TMin) * m, y + b * Scala / 2)
 			Contesto.DrawLine(A, P1, P2)
 
 			' Here red means the last layer is the hotter one.
