@@ -66,34 +66,44 @@ Public Class DrawMateriale
                 Case 0
                     Dim BndWidthBrush As New SolidBrush(colosfondo)
                     buffer.FillRectangle(BndWidthBrush, r3)
+                    BndWidthBrush.Dispose()
                 Case 1
                 Case 2
                     Dim htBrush2 As HatchBrush = New HatchBrush(HatchStyle.Horizontal, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush2, r3)
+                    htBrush2.Dispose()
                 Case 3
                     Dim htBrush3 As HatchBrush = New HatchBrush(HatchStyle.Vertical, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush3, r3)
+                    htBrush3.Dispose()
                 Case 4
                     Dim htBrush4 As HatchBrush = New HatchBrush(HatchStyle.WideDownwardDiagonal, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush4, r3)
+                    htBrush4.Dispose()
                 Case 5
                     Dim htBrush5 As HatchBrush = New HatchBrush(HatchStyle.WideUpwardDiagonal, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush5, r3)
+                    htBrush5.Dispose()
                 Case 6
                     Dim htBrush6 As HatchBrush = New HatchBrush(HatchStyle.SmallGrid, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush6, r3)
+                    htBrush6.Dispose()
                 Case 7
                     Dim htBrush7 As HatchBrush = New HatchBrush(HatchStyle.Cross, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush7, r3)
+                    htBrush7.Dispose()
                 Case 9
                     Dim htBrush1 As HatchBrush = New HatchBrush(HatchStyle.Percent30, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush1, r3)
+                    htBrush1.Dispose()
                 Case 10
                     Dim htBrush10 As HatchBrush = New HatchBrush(HatchStyle.Horizontal, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush10, r3)
+                    htBrush10.Dispose()
                 Case 11
                     Dim htBrush11 As HatchBrush = New HatchBrush(HatchStyle.Weave, cololinea1, colosfondo)
                     buffer.FillRectangle(htBrush11, r3)
+                    htBrush11.Dispose()
             End Select
         End If
         ' The border is drawn after the fill so the fill cannot cover it.
@@ -105,11 +115,17 @@ Public Class DrawMateriale
             Dim stringFormat1 As New StringFormat
             stringFormat1.LineAlignment = StringAlignment.Center
             stringFormat1.Alignment = StringAlignment.Center
-            buffer.DrawString(testo, New System.Drawing.Font("arial", 8.0!), brush1, r3, stringFormat1)
+            Dim font1 As New System.Drawing.Font("arial", 8.0!)
+            buffer.DrawString(testo, font1, brush1, r3, stringFormat1)
+            font1.Dispose()
+            brush1.Dispose()
+            stringFormat1.Dispose()
 
         End If
+        Dim vecchia As Image = pittura.Image
         pittura.Image = topa
-        ' Only the Graphics is disposed here. The bitmap stays in use as the picture box image.
+        If vecchia IsNot Nothing Then vecchia.Dispose()
+        ' The Graphics is disposed here. The new bitmap stays in use as the picture box image.
         buffer.Dispose()
     End Sub
 
@@ -812,7 +828,7 @@ Public Class DrawMateriale
                 sv = IIf(l > h, l, h)
                 j = 0.4
                 ' At most 50 steps of t = h/8 are drawn, covering about 6.25 * h. A 300 x 30 box
-                ' is patterned only to about x = 188. Exit Sub ends Filler once the next step
+                ' is patterned only to about x = 188. Exit For ends the pattern once the next step
                 ' would cross the far edge.
                 For q = 1 To 50
                     If l > h Then
@@ -823,7 +839,7 @@ Public Class DrawMateriale
                         If q = 1 Then contesto.DrawLine(pen, x2, y2 + t / 2, x2 + t / 2, y2 + h - t / 2)
                         contesto.DrawLine(pen, x2 + t, y2 + t / 2, x2 + t / 2, y2 + h - t / 2)
                         x2 = x2 + t
-                        If x2 > ox + l - t Then Exit Sub
+                        If x2 > ox + l - t Then Exit For
                         contesto.DrawArc(pen, CInt(x2), CInt(y2), CInt(t), CInt(t), 0, -90)
                     Else
                         ' In the vertical branch the step is l/4, so 50 steps cover about 12.5 *
@@ -835,7 +851,7 @@ Public Class DrawMateriale
                         contesto.DrawLine(pen, x2 + (t / 2), y2, (x2 + l - t / 2), y2 + t / 2)
                         contesto.DrawLine(pen, x2 + (t / 2), y2 + t, x2 + l - (t / 2), y2 + t / 2)
                         y2 = y2 + t
-                        If y2 > oy + h - t / 2 Then Exit Sub
+                        If y2 > oy + h - t / 2 Then Exit For
                         contesto.DrawArc(pen, CInt(x2 + l - t), CInt(y2 + t / 2 - t), CInt(t), CInt(t), 90, -90)
                     End If
                 Next
@@ -889,6 +905,8 @@ Public Class DrawMateriale
                 End If
 
         End Select
+        pen.Dispose()
+        BndWidthBrush.Dispose()
     End Sub
 
 #End Region
