@@ -15,19 +15,17 @@ Namespace EN_ISO_DIS_52016
         '     CALL READ XML
         Public Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
 
-            ' Any error, such as a reader problem, is skipped line by line. A partial read
-            ' therefore leaves a mix of new and old values.
-            On Error Resume Next
+            ' Any error, such as a reader problem, is passed to the caller. The properties are
+            ' set only after the element has been read, so a failed read keeps the old values.
+            On Error GoTo 0
 
             ' If the current node has another name, the reader is not moved and the properties
             ' keep their previous values.
             If (reader.Name = "ovh") Then
-                With Me
-                    ' A missing or non-numeric attribute reads as 0.
-                    .Dk = Val(reader.GetAttribute("d"))
-                    .Lk = Val(reader.GetAttribute("l"))
-                    .Hk = Val(reader.GetAttribute("h"))
-                End With
+                ' A missing or non-numeric attribute reads as 0.
+                Dim dVal As Double = Val(reader.GetAttribute("d"))
+                Dim lVal As Double = Val(reader.GetAttribute("l"))
+                Dim hVal As Double = Val(reader.GetAttribute("h"))
                 ' The attributes are read before this call because afterwards the reader is on the
                 ' next node. For an empty element this call consumes it whole. Otherwise the check
                 ' below consumes the end tag.
@@ -35,6 +33,11 @@ Namespace EN_ISO_DIS_52016
                 If (reader.Name = "ovh") And (reader.NodeType = Xml.XmlNodeType.EndElement) Then
                     reader.ReadEndElement() 'mette avanti il reader
                 End If
+                With Me
+                    .Dk = dVal
+                    .Lk = lVal
+                    .Hk = hVal
+                End With
             End If
 
         End Sub
@@ -89,7 +92,7 @@ Namespace EN_ISO_DIS_52016
         '     CALL READ XML
         Public Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
 
-            On Error Resume Next
+            On Error GoTo 0
 
             If (reader.Name = "sfi") Then
                 With Me
@@ -151,7 +154,7 @@ Namespace EN_ISO_DIS_52016
         '     CALL READ XML
         Public Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
 
-            On Error Resume Next
+            On Error GoTo 0
 
             If (reader.Name = "obs") Then
                 With Me
@@ -233,7 +236,7 @@ Namespace EN_ISO_DIS_52016
         '     CALL READ XML
         Public Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
 
-            On Error Resume Next
+            On Error GoTo 0
 
             If (reader.Name = "ztu") Then
 
