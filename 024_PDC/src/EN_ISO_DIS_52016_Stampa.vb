@@ -220,10 +220,9 @@ Public Class EN_ISO_DIS_52016_Stampa
         For i As Integer = 0 To motore.output_t.Length - 1
 
             strC(idxCount - 1, 0) = step_0
-            ' The date column takes the first five characters of the short date. The text
-            ' therefore depends on the current culture. Output rows read climate(i), so output_t
-            ' must not be longer than climate.
-            data(idxCount - 1) = motore.climate(i).Data.ToShortDateString.Substring(0, 5)
+            ' The date column holds the day and month, such as "15/03", whatever the culture.
+            ' Output rows read climate(i), so output_t must not be longer than climate.
+            data(idxCount - 1) = motore.climate(i).Data.ToString("dd/MM", System.Globalization.CultureInfo.InvariantCulture)
             strC(idxCount - 1, 2) = motore.output_t(i).week
 
             strC(idxCount - 1, 3) = motore.climate(i).day

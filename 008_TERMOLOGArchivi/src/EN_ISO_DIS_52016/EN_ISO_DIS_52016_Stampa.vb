@@ -24,8 +24,8 @@ Public Class EN_ISO_DIS_52016_Stampa
         primoFile = True
     End Sub
     Public Sub Stampa()
-        ' On Error Resume Next skips any failing call, and the remaining steps still run.
-        On Error Resume Next
+        ' On Error GoTo 0 lets any failing call raise to the caller.
+        On Error GoTo 0
 
         Dim txText As New TextControl
         txText.CreateControl()
@@ -155,7 +155,7 @@ Public Class EN_ISO_DIS_52016_Stampa
 
     End Sub
     Public Sub EsportazioneXLS(ByVal fileName As String, ByVal status As frmStatus, Optional ByVal griglia As GridControl = Nothing)
-        On Error Resume Next
+        On Error GoTo 0
 
         Dim excelEngine As New Syncfusion.XlsIO.ExcelEngine()
 
@@ -263,10 +263,9 @@ Public Class EN_ISO_DIS_52016_Stampa
 
             data2(contRow - 1, 0) = data2c
 
-            ' The day column holds text, the first five characters of the short date. Under a
-            ' day/month/year culture, 15/03/2021 becomes "15/03". The result follows the machine's
-            ' date format.
-            data2b(contRow - 1) = motoreh.climate(k).Data.ToShortDateString.Substring(0, 5)
+            ' The day column holds text, the day and month of the date. 15/03/2021 becomes "15/03"
+            ' whatever the machine's date format.
+            data2b(contRow - 1) = motoreh.climate(k).Data.ToString("dd/MM", System.Globalization.CultureInfo.InvariantCulture)
             data2(contRow - 1, 2) = motoreh.output_t(k).week
             data2(contRow - 1, 3) = motoreh.climate(k).day
             data2(contRow - 1, 4) = motoreh.output_t(k).hours_week
