@@ -302,6 +302,7 @@ Namespace EN_ISO_DIS_52016
             If xml_reader.Name = "MotoreOrario" Then
                 xml_reader.ReadStartElement("MotoreOrario")
                 xml_reader.ReadElementString("GUID")
+                xml_reader.ReadToFollowing("Name")
                 name = xml_reader.ReadElementString("Name")
                 description = xml_reader.ReadElementString("Des")
             End If
