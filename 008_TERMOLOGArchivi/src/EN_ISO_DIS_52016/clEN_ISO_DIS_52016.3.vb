@@ -21,7 +21,7 @@ Partial Public Class clEN_ISO_DIS_52016
 #Region "Funzioni di Calcolo Orario"
     Private Sub CalcolaZona()
         'Gestione dell'errore
-        On Error Resume Next
+        On Error GoTo 0
         ' Clears the stored results for this zone or room before recalculating.
         EliminaCalcoloZona(GUIDZona, LastGUIDLocale)
 
