@@ -221,6 +221,8 @@ Namespace EN_ISO_DIS_52016
                 ' same order WriteXml uses, or they are not read.
                 If reader.Name = elname Then
                     Occupancy(i, ii) = reader.ReadElementString(elname)
+                Else
+                    Occupancy(i, ii) = False
                 End If
             Next
         Next
