@@ -222,8 +222,6 @@ Public Class clEN_ISO_DIS_52016_Generatore
         ' does not move.
         If reader.Name = "gen" Then
 
-            reader.ReadStartElement("gen")
-
             ' g is always written. Val skips the leading space that Str puts before the number.
             Me.ID = Val(reader.GetAttribute("g"))
             ' Each property is set only when its attribute exists. A missing one stays 0, which is
@@ -250,6 +248,8 @@ Public Class clEN_ISO_DIS_52016_Generatore
             If reader.MoveToAttribute("c4") Then Me.C_Qel = Val(reader.GetAttribute("c4"))
             If reader.MoveToAttribute("c5") Then Me.C_Qos_POMPE = Val(reader.GetAttribute("c5"))
             If reader.MoveToAttribute("c6") Then Me.C_Qgn_in_elettrico = Val(reader.GetAttribute("c6"))
+
+            reader.ReadStartElement("gen")
 
             ' WriteXml writes attributes only, so its gen elements close in the start tag. Only an
             ' element stored with a separate closing tag has one to consume here.
