@@ -42,7 +42,12 @@ Public Class clEN_ISO_DIS_52016_Generatori
         Me.Clear()
         Do While reader.Name = "gen"
             Dim oItem As New clEN_ISO_DIS_52016_Generatore
-            oItem.ReadXml(reader)
+            Dim oSub As XmlReader = reader.ReadSubtree()
+            oSub.Read()
+            oItem.ReadXml(oSub)
+            oSub.Close()
+            reader.Read()
+            reader.MoveToContent()
             Me.Add(oItem)
         Loop
 
