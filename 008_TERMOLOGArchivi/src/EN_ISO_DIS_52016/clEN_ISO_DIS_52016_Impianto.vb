@@ -74,7 +74,6 @@ Public Class clEN_ISO_DIS_52016_Impianto
     End Function
 
     Sub WriteXml(writer As System.Xml.XmlWriter) Implements IXmlSerializable.WriteXml
-        On Error Resume Next
         writer.WriteStartElement("imp")
         ' Empty parts are left out; a plant with nothing to write still produces an empty imp
         ' element.
