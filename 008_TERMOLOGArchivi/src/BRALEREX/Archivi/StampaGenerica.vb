@@ -26,6 +26,7 @@ Public Module StampaGenerica
 
             frm.Nome = nomeFilefinale
             frm.ShowDialog()
+            frm.Dispose()
             frm = Nothing
         Else
             ' Opens the file with whatever application the system associates with its extension.
@@ -328,16 +329,18 @@ Public Module StampaGenerica
         ope.MoveNext()
         Dim ultimaPagina As Integer = txText.GetPages().Count
         Dim currentPage As Page
+        ' Each removed character moves the later pages, counted before any removal, back by one.
+        Dim rimossi As Integer = 0
         For y As Integer = 0 To ultimaPagina - 1
             currentPage = ope.Current
             ' A page whose length is 1 counts as empty. The character just before its start is
             ' deleted to remove it.
             If currentPage.Length = 1 Then
-                txText.Select(currentPage.Start - 1, 1)
+                txText.Select(currentPage.Start - 1 - rimossi, 1)
                 txText.Selection.Text = ""
-            Else
-                ope.MoveNext()
+                rimossi += 1
             End If
+            ope.MoveNext()
         Next
     End Sub
     Public Sub ScriviCella_TabelleVariabili(txText As TextControl, tabella As TXTextControl.Table, x As Integer, y As Integer, valore As String)
