@@ -847,6 +847,7 @@ Partial Public Class clEN_ISO_DIS_52016
 					TempoDiCalcolo = TempoDiCalcoloLast / numConteggiTempoDiCalcolo
 					TempoDiCalcolo *= _fine - passo
 					TempoDiCalcolo /= 1000
+					passoCorrente = passo
 					RaiseEvent StepCalcolo(_fine, passoCorrente)
 					BypassStopwatch = False
 				Else

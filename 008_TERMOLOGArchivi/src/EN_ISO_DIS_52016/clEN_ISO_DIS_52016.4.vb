@@ -1314,7 +1314,7 @@ Partial Public Class clEN_ISO_DIS_52016
                 TempoDiCalcolo = TempoDiCalcoloLast / numConteggiTempoDiCalcolo
                 TempoDiCalcolo *= (EndStep - step1)
                 TempoDiCalcolo /= 1000
-                RaiseEvent StepCalcolo(EndStep, rigaDebug)
+                RaiseEvent StepCalcolo(EndStep, step1)
 
                 cronometroAttivo = False
             Else

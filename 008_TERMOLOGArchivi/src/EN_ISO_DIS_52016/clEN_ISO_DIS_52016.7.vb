@@ -1251,7 +1251,7 @@ centrale1B:
                     TempoDiCalcolo /= 1000
 
 
-                    RaiseEvent StepCalcolo(t1, wid_Old)
+                    RaiseEvent StepCalcolo(t1, t)
 
 
                     b = False
