@@ -859,6 +859,7 @@ serra:
                             End If
 
                             'ostacolo
+                            ctrlSkyHeight_tmp = 0
                             If verificaOmbreggiamento OrElse structures(jIndx - 1).obstacle IsNot Nothing Then
                                 If (structures(jIndx - 1).Beta * formulaAngleCardinalToMath - climate(itime - 1).Alfa) <= formulaAngleMathToCardinal _
                                         AndAlso (structures(jIndx - 1).Beta * formulaAngleCardinalToMath - climate(itime - 1).Alfa) >= -formulaAngleMathToCardinal Then
@@ -1285,7 +1286,7 @@ serra:
                     TempoDiCalcolo = TempoDiCalcolo * (myEnd - itime)
                     TempoDiCalcolo = TempoDiCalcolo / 1000
 
-                    RaiseEvent StepCalcolo(myEnd, Cnt1)
+                    RaiseEvent StepCalcolo(myEnd, itime)
                     canUseDebug = False
                 Else
                     canUseDebug = True
