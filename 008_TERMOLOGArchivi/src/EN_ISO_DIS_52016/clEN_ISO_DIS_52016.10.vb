@@ -40,9 +40,9 @@ Partial Public Class clEN_ISO_DIS_52016
             p = 0
 
             ' Full pivoting: the largest absolute entry is searched over the rows and columns
-            ' after k.
-            For i = k + 1 To nrEq
-                For j = k + 1 To nrEq
+            ' from k on.
+            For i = k To nrEq
+                For j = k To nrEq
 
                     If (Math.Abs(MatA(l(i), c(j))) > p) Then
                         p = Math.Abs(MatA(l(i), c(j)))
@@ -59,13 +59,13 @@ Partial Public Class clEN_ISO_DIS_52016
             ''**Righe
 
             If (k <> e) Then
-                swap((l(e)), (l(k)))
+                swap(l(e), l(k))
 
             End If
 
             ''**Colonne
             If (k <> ec) Then
-                swap((c(ec)), (c(k)))
+                swap(c(ec), c(k))
 
             End If
 
