@@ -74,8 +74,8 @@ Partial Public Class clEN_ISO_DIS_52016
       ' FromTimeStep and ToTimeStep both 0 means no period was set, and the scan covers the whole
       ' climate length.
       If general Is Nothing OrElse (general.FromTimeStep = 0 AndAlso general.ToTimeStep = 0) Then
-        ora_Dal = 1
-        ora_Al = Me.HoursCount
+        ora_Dal = 0
+        ora_Al = Me.HoursCount - 1
       Else
         ora_Dal = general.FromTimeStep
         ora_Al = general.ToTimeStep + 1
