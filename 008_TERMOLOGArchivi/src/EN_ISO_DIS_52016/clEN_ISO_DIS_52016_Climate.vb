@@ -214,7 +214,7 @@ Public Class clEN_ISO_DIS_52016_Climate
         Dim Tgiornaliero_orizzontale_max(12) As Double
         Dim codifica As UTF8Encoding
         Dim indFirstCrossMidnightStep As Integer
-        For indiceMese As Integer = 0 To 11
+        For indiceMese As Integer = 0 To 12
             Tgiornaliero_orizzontale_max(indiceMese) = Double.MinValue
             Tgiornaliero_orizzontale_min(indiceMese) = Double.MaxValue
         Next
@@ -642,7 +642,7 @@ Public Class clEN_ISO_DIS_52016_Climate
         Dim Tgiornaliero_orizzontale_max(12) As Double
         Dim codifica As UTF8Encoding
 
-        For indiceMese As Integer = 0 To 11
+        For indiceMese As Integer = 0 To 12
             Tgiornaliero_orizzontale_max(indiceMese) = Double.MinValue
             Tgiornaliero_orizzontale_min(indiceMese) = Double.MaxValue
         Next
@@ -912,7 +912,7 @@ Public Class clEN_ISO_DIS_52016_Climate
         Dim Tgiornaliero_orizzontale_max(12) As Double
         Dim codifica As UTF8Encoding
 
-        For indiceMese As Integer = 0 To 11
+        For indiceMese As Integer = 0 To 12
             Tgiornaliero_orizzontale_max(indiceMese) = Double.MinValue
             Tgiornaliero_orizzontale_min(indiceMese) = Double.MaxValue
         Next
@@ -1816,7 +1816,7 @@ Public Class clEN_ISO_DIS_52016_Climate
             If reader.MoveToAttribute("q") Then AlfaDiretta = Val(reader.GetAttribute("q"))
             Tailored = False
             If reader.MoveToAttribute("tt") Then
-                Tailored = Not Val(reader.GetAttribute("tt")) = 0
+                Tailored = Not Val(reader.GetAttribute("tt")) = 0 OrElse String.Equals(reader.GetAttribute("tt"), Boolean.TrueString, StringComparison.OrdinalIgnoreCase)
             Else
                 Tailored = False
             End If
