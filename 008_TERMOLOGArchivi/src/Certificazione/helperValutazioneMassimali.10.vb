@@ -67,7 +67,7 @@ Namespace Certificazione
 
                         Dim centrale As cl_CentraleTermica = ClGlobal.edificio.CentraliTermiche.Find(sost.GUIDCentraleNuova)
 
-                        If centrale.Serve_H Then
+                        If centrale IsNot Nothing AndAlso centrale.Serve_H Then
 
                             For Each generatore In centrale.generatori_XML
 
@@ -89,7 +89,7 @@ Namespace Certificazione
 
                         ' A plant serving only hot water counts when it replaces the water heater
                         ' with a heat pump.
-                        If centrale.Serve_SoloW AndAlso centrale.SostituisceScaldaacquaconPDC Then
+                        If centrale IsNot Nothing AndAlso centrale.Serve_SoloW AndAlso centrale.SostituisceScaldaacquaconPDC Then
                             CostoGeneratore_Kw += sost.CostoOutput
                             If sost.CostoOutput = 0 AndAlso Not sost.CostoIntervento.CategoriaMiTE_NonPrevista Then
                                 haCostiNonCoerenti = True
@@ -267,14 +267,14 @@ Namespace Certificazione
                                         End Select
 
                                     Next
+                                End If
 
-                                    If centrale.Serve_SoloW AndAlso centrale.SostituisceScaldaacquaconPDC AndAlso uniImm.Get_Utilizza_Un_SI_W(collezionezone, centrale.GUID_SI_W, "STATODIFATTO") Then
-                                        ' The share is the unit's area over the total area
-                                        ' recorded for this water system, e.g. 60 m² of 300 m²
-                                        ' gives 0.2.
-                                        rapporto = uniImm.Superficie_2013 / ripartizioneSI(centrale.GUID_SI_W)
-                                        ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput * rapporto)
-                                    End If
+                                If centrale.Serve_SoloW AndAlso centrale.SostituisceScaldaacquaconPDC AndAlso uniImm.Get_Utilizza_Un_SI_W(collezionezone, centrale.GUID_SI_W, "STATODIFATTO") Then
+                                    ' The share is the unit's area over the total area
+                                    ' recorded for this water system, e.g. 60 m² of 300 m²
+                                    ' gives 0.2.
+                                    rapporto = uniImm.Superficie_2013 / ripartizioneSI(centrale.GUID_SI_W)
+                                    ms.AddCostoIntervento(MassimaleIntervento.TipoInterventoMassimale.Generatore, costo * rapporto, IVA * rapporto, altriCosti * rapporto, 0, costoCoeffiecienteGeneratori * sost.CostoOutput * rapporto)
                                 End If
 
                             End If
@@ -291,7 +291,7 @@ Namespace Certificazione
 
                                 Dim solare As cl_SolareTermico = ClGlobal.edificio.SolariTermici.Find(sost.GUIDSolareTermico)
 
-                                If solare.ServeUI(uniImm, collezionezone) Then
+                                If solare IsNot Nothing AndAlso solare.ServeUI(uniImm, collezionezone) Then
                                     ' Solar thermal gets cost only; no fee share is added for it
                                     ' here.
                                     rapporto = dammiRipartizioneSolare(solare, uniImm, collezionezone, ripartizioneSI, False)
