@@ -88,8 +88,6 @@ Public Class clEN_ISO_DIS_52016_SistemaImpiantistico
         ' element.
         If reader.Name = "si" Then
 
-            reader.ReadStartElement("si")
-
             Me.GUID = reader.GetAttribute("s1")
             ' s2 holds the service as its number, so the numbering of the service values is part
             ' of the stored format.
@@ -101,6 +99,9 @@ Public Class clEN_ISO_DIS_52016_SistemaImpiantistico
             If reader.MoveToAttribute("d3") Then Me.Qaux_d = Val(reader.GetAttribute("d3"))
             If reader.MoveToAttribute("f1") Then Me.Qhr = Val(reader.GetAttribute("f1"))
             If reader.MoveToAttribute("p1") Then Me.Fi_des = Val(reader.GetAttribute("p1"))
+
+            reader.MoveToElement()
+            reader.ReadStartElement("si")
 
             ' WriteXml puts attributes only in si, so its output closes in the start tag; only an
             ' element stored with a separate closing tag has one to consume here.
