@@ -189,7 +189,7 @@ Public Class clEN_ISO_DIS_52016_VectorCompares
         ' Keeps the reader from fetching external DTDs or entities that the file refers to.
         xr.XmlResolver = Nothing
         ' legge la prima riga
-        If xr.Name = "" Then xr.Read()
+        xr.MoveToContent()
         If xr.Name = "vcc" Then
 
             xr.GetAttribute("n")
@@ -208,7 +208,7 @@ Public Class clEN_ISO_DIS_52016_VectorCompares
         On Error Resume Next
         ' Lets the method start either on the <vcc> element or on a fresh reader not yet
         ' positioned on any node.
-        If reader.Name = "" Then reader.Read()
+        If reader.Name = "" Then reader.MoveToContent()
 
         If reader.Name = "vcc" Then
 
