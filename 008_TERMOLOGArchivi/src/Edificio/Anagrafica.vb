@@ -228,6 +228,9 @@ End Class
         If reader.Name = "Anagrafica" Then
             ' Elements are read strictly in the order WriteXml writes them, so both methods must
             ' change together.
+            ' Impresa and IscrizioneCCIAA are attributes, which readers that do not know them skip.
+            Me.Impresa = (reader.GetAttribute("Impresa") = "True")
+            Me.IscrizioneCCIAA = reader.GetAttribute("IscrizioneCCIAA")
             reader.ReadStartElement("Anagrafica")
             Me.Id = reader.ReadElementString("ID")
             Me.Cellulare = reader.ReadElementString("Cellulare")
@@ -261,7 +264,7 @@ End Class
                 ' Text equal to the Bitmap type name is not converted back, so the 1x1 placeholder
                 ' remains.
                 If stringaImmagine <> GetType(System.Drawing.Bitmap).FullName Then
-                    Me.Immagine = System.ComponentModel.TypeDescriptor.GetConverter(Me.Immagine).ConvertFromString(stringaImmagine)
+                    Me.Immagine = System.ComponentModel.TypeDescriptor.GetConverter(Me.Immagine).ConvertFrom(Convert.FromBase64String(stringaImmagine))
                 End If
             End If
 
@@ -272,6 +275,8 @@ End Class
         On Error Resume Next
 
         writer.WriteStartElement("Anagrafica")
+        writer.WriteAttributeString("Impresa", Impresa)
+        writer.WriteAttributeString("IscrizioneCCIAA", IscrizioneCCIAA)
 
         writer.WriteElementString("ID", Id)
         writer.WriteElementString("Cellulare", Cellulare)
@@ -294,7 +299,7 @@ End Class
         writer.WriteElementString("Tipo", Tipo)
 
         If Immagine IsNot Nothing Then
-            writer.WriteElementString("Immagine", System.ComponentModel.TypeDescriptor.GetConverter(Me.Immagine).ConvertToString(Me.Immagine))
+            writer.WriteElementString("Immagine", Convert.ToBase64String(DirectCast(System.ComponentModel.TypeDescriptor.GetConverter(Me.Immagine).ConvertTo(Me.Immagine, GetType(Byte())), Byte())))
         End If
 
 
@@ -321,6 +326,9 @@ End Class
             .WEB = Me.WEB
             .IscrizioneOrdine = Me.IscrizioneOrdine
             .Titolo = Me.Titolo
+            .Tipo = Me.Tipo
+            .Impresa = Me.Impresa
+            .IscrizioneCCIAA = Me.IscrizioneCCIAA
             .Indirizzo2 = CType(Me.Indirizzo2.Clone, Città)
             ' The image is cloned, so the copy does not share the source's Image object.
             If Me.Immagine IsNot Nothing Then .Immagine = Me.Immagine.Clone
