@@ -349,6 +349,7 @@ Public Class Città
         Dim ProvC As New Città
         With ProvC
             .Id = Me.Id
+            .Altitudine = Me.Altitudine
             .CAP = Me.CAP
             .Latitudine = Me.Latitudine
             .Longitudine = Me.Longitudine
