@@ -15,8 +15,8 @@ Namespace Edificio
     Public Class clDispersione_OUTPUT_PRO_C
 
         ''' <summary>
-        ''' Defaults to 1 while every other scalar defaults to 0. WriteXml leaves out a btrx of 0,
-        ''' so a fresh instance reads that case back as 1.
+        ''' Defaults to 1 while every other scalar defaults to 0. WriteXml leaves out a btrx of 1,
+        ''' so a fresh instance reads that case back as its default.
         ''' </summary>
         Public Property btrx As Single = 1
 
@@ -156,7 +156,7 @@ Namespace Edificio
         ''' <summary>
         ''' Fills only the values whose elements are present and leaves the rest as they were. Call
         ''' it on a fresh instance, whose grids are all 0, so that values left out by WriteXml come
-        ''' back as 0.
+        ''' back as their defaults.
         ''' </summary>
         Sub ReadXml(reader As XmlReader)
             'su errore di lettura passa oltre
@@ -248,7 +248,8 @@ Namespace Edificio
         End Sub
 
         ''' <summary>
-        ''' Writes only non-zero values. An all-zero result gives an empty "c" element. The largest
+        ''' Writes only non-zero values, but btrx only when it is not 1. An all-zero result with a
+        ''' btrx of 1 gives an empty "c" element. The largest
         ''' output has 6 scalars, 31 × 24 × 10 = 7440 grid elements and 3 corrections.
         ''' </summary>
         Sub WriteXml(writer As XmlWriter)
@@ -258,7 +259,7 @@ Namespace Edificio
             ' Str always writes a period as decimal separator and puts a leading space before
             ' non-negative numbers. Str(2.5) gives " 2.5" and Str(-1) gives "-1", and Val reads
             ' both back.
-            If Me.btrx <> 0 Then
+            If Me.btrx <> 1 Then
                 writer.WriteElementString("_a", Str(Me.btrx))
             End If
             If Me.Peso <> 0 Then
