@@ -482,9 +482,9 @@ Partial Public Class Edificio
                                                   Optional _Stato_H_ As String = "STATODIFATTO") _
                                                   As List(Of cl_CentraleTermica)
 
-        ' Only the H state is passed and W stays "STATODIFATTO". So an H state other than
-        ' "STATODIFATTO" or "SENZAIMPIANTO" yields no heating plants here.
-        Dim Collezione As cl_CollezioneCentraleTermica = Get_CentraliTermiche_Attive(progettoCorrente, _Stato_H_)
+        ' W takes the H state, so both agree, except for "SENZAIMPIANTO", where W stays
+        ' "STATODIFATTO".
+        Dim Collezione As cl_CollezioneCentraleTermica = Get_CentraliTermiche_Attive(progettoCorrente, _Stato_H_, If(_Stato_H_ = "SENZAIMPIANTO", "STATODIFATTO", _Stato_H_))
 
         ' An empty result is returned as the collection itself; otherwise the Serve_H filter
         ' builds a new list.
@@ -500,9 +500,9 @@ Partial Public Class Edificio
                                                   Optional _Stato_W_ As String = "STATODIFATTO") _
                                                   As List(Of cl_CentraleTermica)
 
-        ' This mirrors the H variant with H fixed to "STATODIFATTO", so the same rule on differing
-        ' states applies to _Stato_W_.
-        Dim Collezione As cl_CollezioneCentraleTermica = Get_CentraliTermiche_Attive(progettoCorrente, "STATODIFATTO", _Stato_W_)
+        ' This mirrors the H variant: H takes the W state, except for "SENZAIMPIANTO", where H
+        ' stays "STATODIFATTO".
+        Dim Collezione As cl_CollezioneCentraleTermica = Get_CentraliTermiche_Attive(progettoCorrente, If(_Stato_W_ = "SENZAIMPIANTO", "STATODIFATTO", _Stato_W_), _Stato_W_)
         If Collezione.Count = 0 Then
             Return Collezione
         Else
