@@ -160,7 +160,7 @@ Namespace Edificio
                         v1 = v2
                     End If
                 Next
-                v2 = New devDept.Geometry.Vector2D(poli(poli.Count - 1).X - poli(0).X, poli(poli.Count - 1).Y - poli(0).Y)
+                v2 = New devDept.Geometry.Vector2D(poli(0).X - poli(poli.Count - 1).X, poli(0).Y - poli(poli.Count - 1).Y)
                 v2.Normalize()
                 If devDept.Geometry.Vector2D.AngleBetween(v1, v2) < 0.001 Then
                 Else
