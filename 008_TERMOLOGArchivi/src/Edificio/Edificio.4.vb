@@ -178,7 +178,7 @@ Namespace Edificio
                             staccatidi = liv.hPav / 2
                         Else
                             hImp = (liv.hNetta + liv.hPav / Div_Pav + liv.hSof / Div_Sof)
-                            staccatidi = liv.hPav / 2
+                            staccatidi = liv.hPav / Div_Pav
                         End If
                     End If
                 Else

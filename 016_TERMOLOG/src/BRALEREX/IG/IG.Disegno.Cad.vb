@@ -203,9 +203,7 @@ Partial Public Class IG
                     staccatidi = pEdificio.Livelli(piano).hPav / 2
                 Else
                     himp = pEdificio.Livelli(piano).hNetta + pEdificio.Livelli(piano).hPav / pavdove + pEdificio.Livelli(piano).hSof / sofdove
-                    ' Middle levels always take half the floor slab as staccatidi, whatever their
-                    ' PavDove.
-                    staccatidi = pEdificio.Livelli(piano).hPav / 2
+                    staccatidi = pEdificio.Livelli(piano).hPav / pavdove
                 End If
             Else
                 himp = pEdificio.Livelli(piano).hNetta + pEdificio.Livelli(piano).hPav / pavdove + pEdificio.Livelli(piano).hSof / sofdove
