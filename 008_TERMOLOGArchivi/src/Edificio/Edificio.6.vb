@@ -61,7 +61,7 @@ Partial Public Class Edificio
             '*** colore di sfondo del progetto (rimasta nella lettura ma storicizzata nella scrittura dal 5-7//2022
             If reader.Name = "op28" Then My_Settings_CameraX = Val(reader.ReadElementString())
             If reader.Name = "op29" Then My_Settings_CameraY = Val(reader.ReadElementString())
-            If reader.Name = "op30" Then My_Settings_CameraY = Val(reader.ReadElementString())
+            If reader.Name = "op30" Then My_Settings_CameraZ = Val(reader.ReadElementString())
 
             ' These four values are untagged and read in file order. Each must be between 0 and
             ' 255, or Color.FromArgb throws and the light colour stays unchanged.
