@@ -375,7 +375,7 @@ Namespace Edificio
                             hShed = pm3.Z - pm0.Z
                         End If
                         If struDaOmbregg.DimensioniAuto Then
-                            hs5_ = hShed + (GetHPartizioniVerticali(livello) - struDaOmbregg.HSotto) / 2
+                            hs5_ = hShed + (GetHPartizioniVerticali(livellomuro) - struDaOmbregg.HSotto) / 2
                         Else
                             hs5_ = hShed + ((struDaOmbregg.H1 + struDaOmbregg.H2) / 2 - struDaOmbregg.HSotto) / 2
                         End If
@@ -405,8 +405,8 @@ Namespace Edificio
                             If struDaOmbregg.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA OrElse struDaOmbregg.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.E_PORTA Then
                                 ele.c_2 = struDaOmbregg.H
                                 If struEvidenziata Is Nothing Then
-                                    If Livelli(livello).Strutture.DizionarioMURI2.ContainsKey(struDaOmbregg.GUIDMadre) Then
-                                        struEvidenziata = Livelli(livello).Strutture(Livelli(livello).Strutture.DizionarioMURI2(struDaOmbregg.GUIDMadre))
+                                    If Livelli(livellomuro).Strutture.DizionarioMURI2.ContainsKey(struDaOmbregg.GUIDMadre) Then
+                                        struEvidenziata = Livelli(livellomuro).Strutture(Livelli(livellomuro).Strutture.DizionarioMURI2(struDaOmbregg.GUIDMadre))
                                     End If
                                 End If
 
