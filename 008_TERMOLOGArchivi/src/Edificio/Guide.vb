@@ -45,10 +45,12 @@ Namespace Edificio
             Dim Guida As Guida
             If reader.Name = "Guide" Then
                 reader.ReadStartElement("Guide")
-                Do While reader.ReadElementString("Guida")
+                Do While reader.IsStartElement("Guida")
+                    reader.ReadStartElement("Guida")
                     Guida = New Guida
                     Guida.ReadXml(reader)
                     Me.Add(Guida)
+                    reader.ReadEndElement()
                 Loop
                 reader.ReadEndElement()
             Else
