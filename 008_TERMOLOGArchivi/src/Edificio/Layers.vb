@@ -257,10 +257,13 @@ Namespace Edificio
             If reader.Name = "Layers" Then
                 reader.ReadStartElement("Layers")
                 Dim Layer As DXF.LayerDXF
-                While reader.ReadElementString("Layer")
+                While reader.IsStartElement("Layer")
+                    ' WriteXml wraps each layer's own Layer element in another one.
+                    reader.ReadStartElement("Layer")
                     Layer = New DXF.LayerDXF
                     Layer.ReadXml(reader)
                     Add(Layer)
+                    reader.ReadEndElement()
                 End While
                 reader.ReadEndElement()
             End If
