@@ -84,9 +84,9 @@ Public Class clZR_OUTPUT_INV_PerOgni_EdificioConfinante
     End Sub
 
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader)
-        ' With On Error Resume Next a failed read is skipped and the next statement runs, so a bad
-        ' element leaves its field unchanged instead of stopping the load.
-        On Error Resume Next
+        ' A failed read is not trapped here, so a bad element stops the load and the error
+        ' reaches the caller.
+        On Error GoTo 0
 
         ' DisperdoVersoQuestoEdificioConfinante is neither read here nor written by WriteXml, so
         ' it keeps its current value through this format.
