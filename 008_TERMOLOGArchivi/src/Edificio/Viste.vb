@@ -201,8 +201,8 @@ Namespace Edificio
         End Sub
 
         Public Function Clone() As Object Implements System.ICloneable.Clone
-            ' Only name, protection, GUID, distance, type and plane fields are copied. The display
-            ' options keep their defaults, and the copy has the same GUID as the source.
+            ' Name, protection, GUID, distance, type, plane fields and display options are copied,
+            ' and the copy has the same GUID as the source.
             Dim oggetto_creato As New Vista
             With oggetto_creato
                 .Protetta = Me.Protetta
@@ -217,6 +217,26 @@ Namespace Edificio
                 .CosX = Me.CosX
                 .CosY = Me.CosY
                 .CosZ = Me.CosZ
+                .My_Settings_TREDAntiAlias = Me.My_Settings_TREDAntiAlias
+                .My_Settings_TRED_gEO = Me.My_Settings_TRED_gEO
+                .My_Settings_TREDOmbra = Me.My_Settings_TREDOmbra
+                .My_Settings_TREDSolido = Me.My_Settings_TREDSolido
+                .My_Settings_TREDSfondo = Me.My_Settings_TREDSfondo
+                .My_Settings_TREDEdificioGrigio = Me.My_Settings_TREDEdificioGrigio
+                .My_Settings_TREDBordi = Me.My_Settings_TREDBordi
+                .My_Settings_TREDNomi = Me.My_Settings_TREDNomi
+                .My_Settings_TREDGriglia = Me.My_Settings_TREDGriglia
+                .My_Settings_TREDSeparare = Me.My_Settings_TREDSeparare
+                .My_Settings_TREDOpacità = Me.My_Settings_TREDOpacità
+                .My_Settings_TREDVista = Me.My_Settings_TREDVista
+                .My_Settings_TREDColoreLuce = Me.My_Settings_TREDColoreLuce
+                .My_Settings_TREDSepara = Me.My_Settings_TREDSepara
+                .My_Settings_TREDLineeNascoste = Me.My_Settings_TREDLineeNascoste
+                .My_Settings_ColoriStrutture = Me.My_Settings_ColoriStrutture
+                .My_Settings_Proiezione3D = Me.My_Settings_Proiezione3D
+                .My_Settings_AttenuaSfondo = Me.My_Settings_AttenuaSfondo
+                .My_Settings_AttenuaSfondo_Colore = Me.My_Settings_AttenuaSfondo_Colore
+                .My_Settings_SunChart = Me.My_Settings_SunChart
             End With
             Clone = oggetto_creato
         End Function
