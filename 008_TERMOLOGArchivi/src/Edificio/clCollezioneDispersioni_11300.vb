@@ -236,9 +236,9 @@ Namespace Edificio
 
                 Me.Clear()
 
-                ' Here a surface counts as graphic when its Crono is at least 1000. Other members
+                ' Here a surface counts as graphic when its Crono is at least 10000. Other members
                 ' use GUIDGrafica = '-1' instead.
-                Dim qry As String = "SELECT * FROM Dispersioni WHERE Crono >= 1000"
+                Dim qry As String = "SELECT * FROM Dispersioni WHERE Crono >= 10000"
                 qry &= " ORDER BY idlocale,Crono"
                 Using comm As SqlServerCe.SqlCeCommand = connection.CreateCommand()
                     comm.CommandText = qry
@@ -803,12 +803,12 @@ Namespace Edificio
                             If Not rs1.Read Then
                                 vk = dictionary_Ubi(CInt(rs("idstruttura")))
                                 If vk > 0 Then
-                                    listaQry.Add(String.Format("UPDATE Dispersioni Set k={0} WHERE id={1}", Str(vk), rs("id").ToString))
+                                    listaQry.Add(String.Format("UPDATE DispersioniNon Set k={0} WHERE id={1}", Str(vk), rs("id").ToString))
                                 End If
                             Else
                                 vk = dictionary_Ube(CInt(rs("idstruttura")))
                                 If vk > 0 Then
-                                    listaQry.Add(String.Format("UPDATE Dispersioni Set k={0} WHERE id={1}", Str(vk), rs("id").ToString))
+                                    listaQry.Add(String.Format("UPDATE DispersioniNon Set k={0} WHERE id={1}", Str(vk), rs("id").ToString))
                                 End If
                             End If
                             rs1.Close()
@@ -891,7 +891,7 @@ Namespace Edificio
                         Dim idZonaMax As Integer
                         Dim idZonaMin As Integer
                         '0 I SEGUENTI CONTROLLI SI RENDONO NECESSARI CON LA VECCHIA MODALITA' DI SELEZIONE 
-                        If progettoCorrente.IstanzaProprieta.DizionarioUIIdZonaMin Is Nothing Then progettoCorrente.IstanzaProprieta.DizionarioUIIdZonaMax = New Dictionary(Of String, Integer)
+                        If progettoCorrente.IstanzaProprieta.DizionarioUIIdZonaMax Is Nothing Then progettoCorrente.IstanzaProprieta.DizionarioUIIdZonaMax = New Dictionary(Of String, Integer)
                         If progettoCorrente.IstanzaProprieta.DizionarioUIIdZonaMin Is Nothing Then progettoCorrente.IstanzaProprieta.DizionarioUIIdZonaMin = New Dictionary(Of String, Integer)
 
                         ' When a unit's zone-id range is unknown, either bound is 0 and all rows
@@ -1860,12 +1860,10 @@ Namespace Edificio
                     If Rist("nonsostituibile") = False Then
                         Area = Area + Rist("areaNetta")
                         If Rist("NElementi") Is DBNull.Value Then
-                            NumNonSost = NumNonSost + 1
+                            NumSost = NumSost + 1
                         Else
-                            NumNonSost = NumNonSost + Rist("NElementi")
+                            NumSost = NumSost + Rist("NElementi")
                         End If
-
-                        NumSost = NumSost + Rist("NElementi")
                     Else
                         If Rist("NElementi") Is DBNull.Value Then
                             NumNonSost = NumNonSost + 1
@@ -2478,7 +2476,7 @@ Namespace Edificio
                 sb.Append(",")
                 sb.Append(cronoSucc)
                 sb.Append(",")
-                sb.Append("'" & Trim(nome))
+                sb.Append("'" & Replace(Trim(nome), "'", "''"))
                 sb.Append("',")
                 ' Str keeps the decimal separator a period in the SQL, whatever the culture.
                 sb.Append((Str(System.Math.Abs(lunghezza) * numero)))
@@ -2682,6 +2680,7 @@ Namespace Edificio
                     IDZ = CInt(Rist_1_3("idzona"))
                     If Not dizioLocali.ContainsKey(CInt(Rist_1_3("idlocale"))) Then dizioLocali.Add(CInt(Rist_1_3("idlocale")), CInt(Rist_1_3("idlocale")))
                 End While
+                Rist_1_3.Close()
 
                 IDs.Clear()
 
@@ -3105,6 +3104,7 @@ Namespace Edificio
                 End While
                 Rist_1_2.Close()
             End Using
+            connection.Close()
         End Function
 
         ''' <summary>
