@@ -98,7 +98,7 @@ Namespace Edificio
             Using command As SqlCeCommand = connection.CreateCommand()
                 command.CommandText = "SELECT idLocale, idZona FROM Locali"
                 Dim rdr As SqlCeDataReader = command.ExecuteReader()
-                While rdr.Read()
+                While rdr IsNot Nothing AndAlso rdr.Read()
                     lista.Add(New Tuple(Of Integer, Integer)(CInt(rdr(0)), CInt(rdr(1))))
                 End While
                 rdr.Close()
@@ -130,7 +130,7 @@ Namespace Edificio
             Using command As SqlCeCommand = connection.CreateCommand()
                 command.CommandText = "SELECT * FROM Locali where IDZona=" & IDzona
                 Dim rdr As SqlCeDataReader = command.ExecuteReader()
-                While rdr.Read()
+                While rdr IsNot Nothing AndAlso rdr.Read()
                     local = New clLocale_11300(progettocorrente, folderTemp)
                     ' Each locale reads its own fields from the current row and may run further
                     ' queries on the same connection.
