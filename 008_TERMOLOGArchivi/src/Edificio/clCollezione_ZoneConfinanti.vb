@@ -140,7 +140,7 @@ Namespace Edificio
             Using sqlcomm = connection.CreateCommand
                 sqlcomm.CommandText = sql
                 Dim dataReader = sqlcomm.ExecuteReader
-                While dataReader.Read
+                While dataReader IsNot Nothing AndAlso dataReader.Read
                     Dim c As New clZonaConfinante(progettocorrente, folderTemp)
                     c.RecuperaDati(connection, dataReader, recuperaAncheDispersioni)
                     Me.Add(c)
@@ -188,7 +188,7 @@ Namespace Edificio
                 sqlcomm.CommandText = sql
                 Dim dataReader = sqlcomm.ExecuteReader
 
-                While dataReader.Read
+                While dataReader IsNot Nothing AndAlso dataReader.Read
 
                     Dim c As New clZonaConfinante(progettocorrente, folderTemp)
                     c.RecuperaDati(connection, dataReader, recuperaAncheDispersioni)
@@ -233,7 +233,7 @@ Namespace Edificio
                 sqlcomm.CommandText = sql
                 Dim dataReader = sqlcomm.ExecuteReader
 
-                While dataReader.Read
+                While dataReader IsNot Nothing AndAlso dataReader.Read
 
                     Dim c As New clZonaConfinante(progettocorrente, folderTemp)
                     c.RecuperaDati(connection, dataReader, recuperaAncheDispersioni)
@@ -277,21 +277,27 @@ Namespace Edificio
             ' Everything except neighbouring buildings (TipoZNRindex 2).
             Dim sql = "SELECT * FROM ZoneNonRiscaldate Where TipoZNRindex <> 2"
 
-            Using sqlcomm = connection.CreateCommand
-                sqlcomm.CommandText = sql
-                Dim dataReader = sqlcomm.ExecuteReader
+            Try
+                Using sqlcomm = connection.CreateCommand
+                    sqlcomm.CommandText = sql
+                    Using dataReader = sqlcomm.ExecuteReader
 
-                While dataReader.Read
+                        While dataReader.Read
 
-                    Dim c As New clZonaConfinante(progettocorrente, folderTemp)
-                    c.RecuperaDati(connection, dataReader, recuperaAncheDispersioni)
-                    Me.Add(c)
-                    c = Nothing
+                            Dim c As New clZonaConfinante(progettocorrente, folderTemp)
+                            c.RecuperaDati(connection, dataReader, recuperaAncheDispersioni)
+                            Me.Add(c)
+                            c = Nothing
 
-                End While
+                        End While
 
-                dataReader.Close()
-            End Using
+                        dataReader.Close()
+                    End Using
+                End Using
+            Catch
+                If isConnectionLocal = True Then connection.Close()
+                Throw
+            End Try
 
             If EscludiStrutture13370 = True Then
                 Escludi13370()
@@ -465,7 +471,7 @@ Namespace Edificio
 
                 Dim dr = sc.ExecuteReader
 
-                While dr.Read
+                While dr IsNot Nothing AndAlso dr.Read
 
                     collID.Add(CInt(dr.Item("idZonaN")))
                     collNomi.Add(CInt(dr.Item("idZonaN")), CStr(dr.Item("descrizione")))
@@ -506,7 +512,7 @@ Namespace Edificio
 
                 Dim dr = sc.ExecuteReader
 
-                While dr.Read
+                While dr IsNot Nothing AndAlso dr.Read
 
                     collID.Add(CInt(dr.Item("idZonaN")))
                     collNomi.Add(CInt(dr.Item("idZonaN")), CStr(dr.Item("descrizione")))
