@@ -1296,7 +1296,7 @@ Namespace Edificio
             sqlVal.Append(",")
 
             sqlString.Append("MaggPonteTermico11300,")
-            sqlVal.Append(Me.indexMaggPonteTermico11300)
+            sqlVal.Append(Str(Me.PercMaggiorazionePT))
             sqlVal.Append(",")
 
             sqlString.Append("gamma,")
@@ -1536,7 +1536,7 @@ Namespace Edificio
                     AreaNetta = rsDisp("AreaNetta")
                 Else
 
-                    AreaNetta = VecchiaManiera_AreaNettaDiUnaDispersione(connection, rsDisp("IDZona"), rsDisp("IDLocale"), rsDisp("crono"))
+                    AreaNetta = VecchiaManiera_AreaNettaDiUnaDispersione(connection, rsDisp("IDZona"), rsDisp("IDLocale"), rsDisp("crono"), True)
 
                 End If
 
@@ -1716,6 +1716,12 @@ Namespace Edificio
         ''' </summary>
         Public Shared Function VecchiaManiera_AreaNettaDiUnaDispersione(ByVal connection As SqlCeConnection, ByVal IDZona As Integer,
                                                                          ByVal IDLocale As Integer, ByVal crono As Integer) As Double
+            Return VecchiaManiera_AreaNettaDiUnaDispersione(connection, IDZona, IDLocale, crono, False)
+        End Function
+
+        Private Shared Function VecchiaManiera_AreaNettaDiUnaDispersione(ByVal connection As SqlCeConnection, ByVal IDZona As Integer,
+                                                                         ByVal IDLocale As Integer, ByVal crono As Integer,
+                                                                         ByVal zonaNon As Boolean) As Double
             On Error Resume Next
 
 
@@ -1723,7 +1729,7 @@ Namespace Edificio
             Dim Strsql As String
             Dim Saltanozero As Boolean = False
 
-            Strsql = "SELECT * FROM Dispersioni WHERE idzona=" & IDZona & " AND idlocale=" & IDLocale & " ORDER BY Crono"
+            Strsql = "SELECT * FROM " & IIf(zonaNon, "DispersioniNON", "Dispersioni") & " WHERE idzona=" & IDZona & " AND idlocale=" & IDLocale & " ORDER BY Crono"
             Using Cmd = connection.CreateCommand()
 
                 Cmd.CommandText = Strsql
@@ -2565,27 +2571,27 @@ Namespace Edificio
 
                 If reader.Name = "x" Then
                     ' leftover!
-                    Me.e = Val(reader.ReadElementString("x"))
+                    Me.xBari = Val(reader.ReadElementString("x"))
                 End If
 
                 If reader.Name = "y" Then
                     ' leftover!
-                    Me.e = Val(reader.ReadElementString("y"))
+                    Me.yBari = Val(reader.ReadElementString("y"))
                 End If
 
                 If reader.Name = "z" Then
                     ' leftover!
-                    Me.e = Val(reader.ReadElementString("z"))
+                    Me.zBari = Val(reader.ReadElementString("z"))
                 End If
 
                 If reader.Name = "vx" Then
                     ' leftover!
-                    Me.e = Val(reader.ReadElementString("vx"))
+                    Me.Vx = Val(reader.ReadElementString("vx"))
                 End If
 
                 If reader.Name = "vy" Then
                     ' leftover!
-                    Me.e = Val(reader.ReadElementString("vy"))
+                    Me.Vy = Val(reader.ReadElementString("vy"))
                 End If
 
                 If reader.Name = "hk" Then
