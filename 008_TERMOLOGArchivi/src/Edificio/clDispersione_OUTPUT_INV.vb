@@ -297,7 +297,7 @@ Namespace Edificio
         End Sub
         ''' <summary>
         ''' Writes short element names in a fixed order that ReadXml depends on, so any reordering
-        ''' here has to be made in ReadXml as well. Zero values are left out.
+        ''' here has to be made in ReadXml as well. Zero values are left out, except D1 to D6.
         ''' </summary>
         Public Sub WriteXml(ByVal writer As XmlWriter)
             On Error Resume Next
@@ -370,12 +370,12 @@ Namespace Edificio
             If Not Fer = Nothing Then writer.WriteElementString("Fer", Str(Fer).Trim)
             If Not Rse = Nothing Then writer.WriteElementString("Rse", Str(Rse).Trim)
             If Not Epsilon = Nothing Then writer.WriteElementString("e", Str(Epsilon).Trim)
-            If Not Fhor_d = Nothing Then writer.WriteElementString("D1", Str(Fhor_d).Trim)
-            If Not Fov_d = Nothing Then writer.WriteElementString("D2", Str(Fov_d).Trim)
-            If Not Ffin_d_SX = Nothing Then writer.WriteElementString("D3", Str(Ffin_d_SX).Trim)
-            If Not Ffin_d_DX = Nothing Then writer.WriteElementString("D4", Str(Ffin_d_DX).Trim)
-            If Not Ffin_d = Nothing Then writer.WriteElementString("D5", Str(Ffin_d).Trim)
-            If Not Fshob_d = Nothing Then writer.WriteElementString("D6", Str(Fshob_d).Trim)
+            writer.WriteElementString("D1", Str(Fhor_d).Trim)
+            writer.WriteElementString("D2", Str(Fov_d).Trim)
+            writer.WriteElementString("D3", Str(Ffin_d_SX).Trim)
+            writer.WriteElementString("D4", Str(Ffin_d_DX).Trim)
+            writer.WriteElementString("D5", Str(Ffin_d).Trim)
+            writer.WriteElementString("D6", Str(Fshob_d).Trim)
 
             For k = 0 To 11
                 If Not hr(k) = Nothing Then writer.WriteElementString("E1_" & k, Str(hr(k)).Trim)
