@@ -27,6 +27,10 @@ Public Class clDispersione_OUTPUT_PRO_H
 
         ' Both the written tag "ch" and the class name are accepted as the wrapper. The start tag
         ' is consumed only when the reader stands on it.
+        If (reader.Name = "ch" Or reader.Name = "clDispersione_OUTPUT_PRO_H") AndAlso reader.IsEmptyElement Then
+            reader.Read()
+            Exit Sub
+        End If
         If reader.Name = "ch" Or reader.Name = "clDispersione_OUTPUT_PRO_H" Then reader.ReadStartElement()
 
         'btr_x
