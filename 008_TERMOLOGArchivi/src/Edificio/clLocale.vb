@@ -41,6 +41,7 @@ Namespace Edificio
                 ' was zero fails its test, and the property keeps its current value, which is 0 on
                 ' a new instance. Under On Error Resume Next, a failing step is skipped and
                 ' reading goes on with the next line.
+                Dim vuoto As Boolean = reader.IsEmptyElement
                 reader.ReadStartElement()
                 ' Val reads only a period as decimal separator, whatever the culture, matching Str
                 ' on the write side: " 12.5" gives 12.5, and an empty element gives 0.
@@ -60,7 +61,7 @@ Namespace Edificio
                 If reader.Name = "o" OrElse reader.Name = "Fi" Then Fi = Val(reader.ReadElementString())
                 If reader.Name = "p" OrElse reader.Name = "Fiw" Then Fiw = Val(reader.ReadElementString())
                 If reader.Name = "q" OrElse reader.Name = "Hw" Then Hw = Val(reader.ReadElementString())
-                reader.ReadEndElement()
+                If Not vuoto Then reader.ReadEndElement()
 
             End If
         End Sub
