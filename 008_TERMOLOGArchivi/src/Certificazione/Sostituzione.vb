@@ -752,7 +752,7 @@ Public Class Sostituzione
                 Me.inEN_ISO_DIS_52016.FreeFloatingMoisture = Val(reader.ReadElementString("ffM"))
             End If
             If reader.Name = "auto" Then
-                Me.inEN_ISO_DIS_52016.CalcoloAutomatico = Val(reader.ReadElementString("auto"))
+                Me.inEN_ISO_DIS_52016.CalcoloAutomatico = reader.ReadElementString("auto")
             End If
         End If
         If Me.Tipo = E_TIPO_SOSTITUZIONES.E_POMPE_CIRCOLAZIONE Then

@@ -745,13 +745,14 @@ Public Class clLocale_11300
     ''' </summary>
     Public Sub writeOnDB(ByVal connection As SqlCeConnection, ByVal nomeDB As String, ByVal IDZona As Integer)
         On Error Resume Next
+        Dim le_debo_chiudere As Boolean
 
 
         If connection Is Nothing Then
             ' nomeDB here is the argument, not the field, and it is used only when no connection
             ' is passed.
             connection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
-            Dim le_debo_chiudere As Boolean = True
+            le_debo_chiudere = True
         End If
 
 
@@ -761,6 +762,7 @@ Public Class clLocale_11300
 
         Me.IdZona = IDZona
         writeOnDB(connection)
+        If le_debo_chiudere Then connection.Close()
 
         If Me.Id > 0 Then
         Else
@@ -2003,7 +2005,7 @@ Public Class clLocale_11300
             FLDm = Val(reader.ReadElementString)
             RAI = Val(reader.ReadElementString)
         End If
-        If reader.Name = "usoreg" Then Me.UsoRegolare = CBool(Val(reader.ReadElementString))
+        If reader.Name = "usoreg" Then Me.UsoRegolare = CBool(reader.ReadElementString)
 
 
         If reader.Name = "dt" Then Me.inEN_ISO_DIS_52016.boolDatiTailored = CBool(reader.ReadElementString("dt"))
@@ -2032,7 +2034,7 @@ Public Class clLocale_11300
 
         If reader.Name = "ffM" Then Me.inEN_ISO_DIS_52016.FreeFloatingMoisture = Val(reader.ReadElementString("ffM"))
 
-        If reader.Name = "auto" Then Me.inEN_ISO_DIS_52016.CalcoloAutomatico = CBool(Val(reader.ReadElementString("auto")))
+        If reader.Name = "auto" Then Me.inEN_ISO_DIS_52016.CalcoloAutomatico = CBool(reader.ReadElementString("auto"))
 
 
     End Sub
