@@ -17,9 +17,12 @@ Namespace Edificio
             On Error Resume Next
             ' Both the short tag cloip and the class name are accepted. WriteXml writes cloip.
             If reader.Name = "cloip" OrElse reader.Name = "clLocale_OUTPUT_INV_Ventilazione_PortataDiretta" Then
+                Dim isEmpty As Boolean = reader.IsEmptyElement
                 reader.ReadStartElement()
-                If reader.Name = "Aw" Then Aw = Val(reader.ReadElementString("Aw"))
-                reader.ReadEndElement()
+                If Not isEmpty Then
+                    If reader.Name = "Aw" Then Aw = Val(reader.ReadElementString("Aw"))
+                    reader.ReadEndElement()
+                End If
             End If
         End Sub
 
