@@ -23,7 +23,9 @@ Namespace Edificio
       On Error Resume Next
 
       If (reader.Name = "claip") OrElse (reader.Name = "clLocale_OUTPUT_INV_Ventilazione_PortataIndiretta") Then
+        Dim isEmpty As Boolean = reader.IsEmptyElement
         reader.ReadStartElement()
+        If isEmpty Then Exit Sub
 
         ' Elements must arrive in the order WriteXml writes them (cc0, cd0, cc1, …); one that does
         ' not match at its turn is not read, and every later one then fails too.
