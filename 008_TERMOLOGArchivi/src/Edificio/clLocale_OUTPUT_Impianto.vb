@@ -198,7 +198,9 @@ End Class
         On Error Resume Next
         If reader.Name <> "coivs" AndAlso reader.Name <> "clLocale_OUTPUT_INV_Ventilazione_Servizio" Then Exit Sub
         '*************
+        Dim vuoto As Boolean = reader.IsEmptyElement
         reader.ReadStartElement()
+        If vuoto Then Exit Sub
         '*************
         If reader.Name = "c1" Then
             c1 = Val(reader.ReadElementString("c1"))
@@ -254,7 +256,9 @@ End Class
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader)
         On Error Resume Next
         If reader.Name <> "OUTPUT_Involucro" Then Exit Sub
+        Dim vuoto As Boolean = reader.IsEmptyElement
         reader.ReadStartElement("OUTPUT_Involucro")
+        If vuoto Then Exit Sub
         ' These values are read and discarded so that files still holding them parse in order.
         If reader.Name = "Htia" Then
             reader.ReadElementString("Htia")
@@ -301,9 +305,11 @@ End Class
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader)
         On Error Resume Next
         If reader.Name <> "clZNR_Serra_OUTPUT_PRO_H" Then Exit Sub
+        Dim vuoto As Boolean = reader.IsEmptyElement
         reader.ReadStartElement("clZNR_Serra_OUTPUT_PRO_H")
         ' WriteXml omits zeros, so every value is reset first and an absent element reads as zero.
         Htue = 0 : Hvue = 0 : Hue = 0 : Htiu = 0 : Hviu = 0 : Hiu = 0 : bu = 0
+        If vuoto Then Exit Sub
         If reader.Name = "Htue" Then
             Htue = Val(reader.ReadElementString("Htue"))
         End If
