@@ -378,13 +378,13 @@ Public Class clLocale_OUTPUT_PRO_C
 		' WriteXml writes its own wrapper element, which ReadXml expects to be positioned on.
 		writer.WriteStartElement("clLocale_OUTPUT_PRO_C")
 
-		' Values equal to 0 are not written. On reading, a missing element leaves the field as it
-		' is, so a saved 0 comes back as whatever the object already holds. On a new instance that
-		' means 1 for the two coeff_occ coefficients.
+		' Values equal to 0 are not written, except the two coeff_occ coefficients, which default
+		' to 1 and are always written. On reading, a missing element leaves the field as it
+		' is, so a saved 0 comes back as whatever the object already holds.
 		If PesoPavimento <> 0 Then writer.WriteElementString("PesoPavimento", Str(PesoPavimento))
 		If indiceAffollamento <> 0 Then writer.WriteElementString("indiceAffollamento", Str(indiceAffollamento))
-		If coeff_occ_Contemporaneita <> 0 Then writer.WriteElementString("coeff_occ_Contemporaneita", Str(coeff_occ_Contemporaneita))
-		If coeff_occ_OccupazioneBreve <> 0 Then writer.WriteElementString("coeff_occ_OccupazioneBreve", Str(coeff_occ_OccupazioneBreve))
+		writer.WriteElementString("coeff_occ_Contemporaneita", Str(coeff_occ_Contemporaneita))
+		writer.WriteElementString("coeff_occ_OccupazioneBreve", Str(coeff_occ_OccupazioneBreve))
 		If Fi_int_lat_persona <> 0 Then writer.WriteElementString("Fi_int_lat_persona", Str(Fi_int_lat_persona))
 		If Fi_int_sen_persona <> 0 Then writer.WriteElementString("Fi_int_sen_persona", Str(Fi_int_sen_persona))
 
