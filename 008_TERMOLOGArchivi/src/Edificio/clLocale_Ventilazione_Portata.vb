@@ -121,6 +121,7 @@ Namespace Edificio
             On Error Resume Next
             ' Both the short tag clip and the class name are accepted. WriteXml writes clip.
             If reader.Name = "clip" OrElse reader.Name = "clLocale_OUTPUT_INV_Ventilazione_Portata" Then
+                Dim vuoto As Boolean = reader.IsEmptyElement
                 reader.ReadStartElement()
 
                 For i As Integer = 0 To 11
@@ -131,10 +132,10 @@ Namespace Edificio
                 If reader.Name = "q2" OrElse reader.Name = "qvekmn_riferimento" Then qvekmn_riferimento = Val(reader.ReadElementString)
                 If reader.Name = "q3" OrElse reader.Name = "Cind" Then Cind = Val(reader.ReadElementString)
 
-                ' When every value is zero, the writer emits an empty clip element. That element
-                ' has no end tag, so the end tag is consumed only when the reader is actually on
-                ' one.
-                If reader.NodeType = Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
+                ' Files written when every value was zero, Cind included, hold an empty clip
+                ' element. That element has no end tag, so the end tag is consumed only when the
+                ' element was not empty and the reader is actually on one.
+                If Not vuoto AndAlso reader.NodeType = Xml.XmlNodeType.EndElement Then reader.ReadEndElement()
             End If
         End Sub
 
@@ -150,7 +151,8 @@ Namespace Edificio
 
             If Not qvekmn_effettivo_bve1 = 0R Then writer.WriteElementString("q1", Str(qvekmn_effettivo_bve1))
             If Not qvekmn_riferimento = 0R Then writer.WriteElementString("q2", Str(qvekmn_riferimento))
-            If Not Cind = 0R Then writer.WriteElementString("q3", Str(Cind))
+            ' Cind defaults to 1, so it is written even when 0, or a saved 0 would reload as 1.
+            writer.WriteElementString("q3", Str(Cind))
 
             writer.WriteEndElement()
         End Sub
