@@ -118,7 +118,7 @@ Namespace Edificio
         Public Shared Function Enum_FunzionamentoVentilatori(ByVal s As String) As clLocale_Ventilazione_PortataMeccanica.E_FunzionamentoVentilatori
             On Error Resume Next
             Select Case s
-                Case "Ventilatori in immissione ed estrazione (doppio flusso) con recupero di calore", 0
+                Case "Ventilatori in immissione ed estrazione (doppio flusso) con recupero di calore", "0"
                     Exit Function
                 Case "Ventilatori in immissione ed estrazione (doppio flusso) senza recupero di calore"
                     Enum_FunzionamentoVentilatori = E_FunzionamentoVentilatori.Ventilatori_immissione_estrazione_doppio_senza_recupero
