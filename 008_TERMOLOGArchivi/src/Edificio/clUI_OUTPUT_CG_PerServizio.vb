@@ -153,7 +153,7 @@ Namespace Edificio
 #End Region
 
         Public Sub ReadXml(reader As XmlReader)
-            On Error Resume Next
+            On Error GoTo 0
             ' Nothing is consumed unless the reader already sits on this element, so a call on any
             ' other node leaves the reader where it was.
             If (reader.Name = "clUI_OUTPUT_CG_PerServizio") Then
