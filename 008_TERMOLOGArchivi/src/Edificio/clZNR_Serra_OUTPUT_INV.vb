@@ -249,6 +249,10 @@ Public Class clZNR_Serra_OUTPUT_INV
         On Error Resume Next
 
         If reader.Name = "clZNR_Serra_OUTPUT_INV" Then
+            If reader.IsEmptyElement Then
+                reader.Read()
+                Exit Sub
+            End If
             reader.ReadStartElement("clZNR_Serra_OUTPUT_INV")
 
             ' Older element names are read and the value is discarded. This moves the reader on,
