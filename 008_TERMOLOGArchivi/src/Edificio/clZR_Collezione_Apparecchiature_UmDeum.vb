@@ -31,7 +31,6 @@ Public Class clZR_Collezione_Apparecchiature_UmDeum
     ''' Carica le apparecchiature dell'impianto, selezionate per la ZR identificata dal folderTemp e dall'ID
     ''' </summary>
     Public Sub CaricaDaXML(ByVal folderTemp As String, ByVal IDZR As Integer)
-        On Error Resume Next
 
         Dim pathXML As String = nomeFileXMLUtilizzato(folderTemp, IDZR)
 
@@ -41,13 +40,14 @@ Public Class clZR_Collezione_Apparecchiature_UmDeum
         ' list.
         If f.Exists = False Then Exit Sub
 
-        Dim reader As New StreamReader(pathXML)
-        Dim x As XmlReader
-        ' With no resolver, external DTDs and entities are not fetched.
-        x = New XmlTextReader(CType(reader, IO.TextReader)) With {.XmlResolver = Nothing}
-        Me.ReadXml(x)
-        x.Close()
-        reader.Close()
+        Using reader As New StreamReader(pathXML)
+            Dim x As XmlReader
+            ' With no resolver, external DTDs and entities are not fetched.
+            x = New XmlTextReader(CType(reader, IO.TextReader)) With {.XmlResolver = Nothing}
+            Me.ReadXml(x)
+            x.Close()
+            reader.Close()
+        End Using
 
     End Sub
 
@@ -57,27 +57,28 @@ Public Class clZR_Collezione_Apparecchiature_UmDeum
     ''' <param name="folderTemp"></param>
     ''' <remarks></remarks>
     Public Sub SalvaXML(ByVal folderTemp As String, ByVal IDZR As Integer)
-        On Error Resume Next
 
         ' Id 0 is never saved, so loading for 0 finds a file only if it was written some other
         ' way.
         If IDZR = 0 Then Exit Sub 'in questa occasione IDZR dovrebbe essere l'id di una zona riscaldata.
 
         Dim pathXML As String = nomeFileXMLUtilizzato(folderTemp, IDZR)
+        Directory.CreateDirectory(Path.Combine(folderTemp, "input"))
 
-        Dim writer As New StreamWriter(pathXML)
-        Dim x As XmlWriter
-        x = New XmlTextWriter(CType(writer, IO.TextWriter))
-        Me.WriteXml(x)
-        x.Close()
-        writer.Close()
+        Using writer As New StreamWriter(pathXML)
+            Dim x As XmlWriter
+            x = New XmlTextWriter(CType(writer, IO.TextWriter))
+            Me.WriteXml(x)
+            x.Close()
+            writer.Close()
+        End Using
 
     End Sub
 
     Public Shared Function nomeFileXMLUtilizzato(folderTemp As String, IDZR As Integer) As String
         ' For example, folder "T" and Id 5 give
-        ' "T\input\ZR_Collezione_Apparecchiature_UmDeum_5.xml". The input folder must already
-        ' exist for saving.
+        ' "T\input\ZR_Collezione_Apparecchiature_UmDeum_5.xml". SalvaXML makes the input folder
+        ' when it is missing.
         Return Path.Combine(folderTemp, "input\ZR_Collezione_Apparecchiature_UmDeum_" + IDZR.ToString + ".xml")
 
     End Function
@@ -88,7 +89,6 @@ Public Class clZR_Collezione_Apparecchiature_UmDeum
     ''' <param name="reader"></param>
     ''' <remarks></remarks>
     Public Sub ReadXml(ByVal reader As XmlReader)
-        On Error Resume Next
         Me.Clear()
 
         ' Moves onto the root element. WriteXml writes no XML declaration, so the root is the
