@@ -282,12 +282,14 @@ Public Class clZR_OUTPUT_INV
         Hv_picco = 0
         Htia = 0
         Hg = 0
+        Hg_HT = 0
         Bve_picco_2012 = 0
 
         Array.Clear(Qve_risc_2013, 0, 12)
         Array.Clear(Hv_EFF_risc, 0, 12)
         Array.Clear(Hv_RIF_risc, 0, 12)
         Array.Clear(Ha_risc, 0, 12)
+        Array.Clear(Ha_risc_HT, 0, 12)
         Array.Clear(Bve_risc_2012, 0, 12)
 
         Array.Clear(Qve_raff_2013, 0, 12)
@@ -297,6 +299,7 @@ Public Class clZR_OUTPUT_INV
         Array.Clear(Bve_raff_2012, 0, 12)
 
         Array.Clear(Htr_risc, 0, 12)
+        Array.Clear(Htr_risc_HT, 0, 12)
 
         Array.Clear(Htr_raff, 0, 12)
 
@@ -306,6 +309,7 @@ Public Class clZR_OUTPUT_INV
 
         Hu_2012 = 0
         Hu_Risc_2013 = 0
+        Hu_Risc_2013_HT = 0
         Hu_Raff_2013 = 0
         Array.Clear(Qr_2012, 0, 12)
         Array.Clear(Qr_Risc_Potenza_2013, 0, 12)
@@ -354,6 +358,7 @@ Public Class clZR_OUTPUT_INV
             Next
         Next
         Array.Clear(gammaC_limite, 0, 12)
+        Array.Clear(UnoSu_gammaC_limite, 0, 12)
         Array.Clear(aC, 0, 12)
         Array.Clear(fC, 0, 12)
         Array.Clear(Temperatura_MediaMensile_Interna, 0, 12)
