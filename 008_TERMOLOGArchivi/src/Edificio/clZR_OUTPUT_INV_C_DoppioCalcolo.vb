@@ -289,8 +289,8 @@ Namespace Edificio
     ''' </summary>
     Public Sub WriteXml(ByVal writer As XmlWriter)
 
-        'Continua nonostante errori in caso di file danneggiati
-        On Error Resume Next
+        'Gli errori di scrittura vengono propagati al chiamante
+        On Error GoTo 0
 
         Dim mese As Integer
         For mese = 0 To 11

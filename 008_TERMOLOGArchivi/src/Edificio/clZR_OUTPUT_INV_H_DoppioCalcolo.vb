@@ -340,12 +340,10 @@ Namespace Edificio
         End Sub
 
         ''' <summary>
-        ''' Writes each month in the order ReadXml checks, so the output reads back in one pass. Any
-        ''' write error is skipped silently by On Error Resume Next.
+        ''' Writes each month in the order ReadXml checks, so the output reads back in one pass. A
+        ''' write error reaches the caller.
         ''' </summary>
         Public Sub WriteXml(ByVal writer As Xml.XmlWriter)
-
-            On Error Resume Next
 
             For i As Integer = 0 To 11
                 ' Zero values are not written. They come back as zero only if the arrays were
