@@ -37,10 +37,14 @@ Namespace Edificio
                 Next
 
                 ' Example: A_Finestre 10 and sunspace Aw 4 give a direct Aw of 6 and a Cind of
-                ' 0.6. If A_Finestre is 0, the division yields NaN or Infinity instead of raising
-                ' an error.
+                ' 0.6. If A_Finestre is 0, there is no area to split and Cind stays 1, as when no
+                ' indirect flows are present.
                 Servizio_Ventilazione.PortataDiretta.outVENT_Dir.Aw = locale.A_Finestre - Servizio_Ventilazione.outVENT.Aw_Indiretto
-                Servizio_Ventilazione.PortataDiretta.outVENT.Cind = Servizio_Ventilazione.PortataDiretta.outVENT_Dir.Aw / locale.A_Finestre
+                If locale.A_Finestre > 0 Then
+                    Servizio_Ventilazione.PortataDiretta.outVENT.Cind = Servizio_Ventilazione.PortataDiretta.outVENT_Dir.Aw / locale.A_Finestre
+                Else
+                    Servizio_Ventilazione.PortataDiretta.outVENT.Cind = 1.0#
+                End If
 
             Else
 

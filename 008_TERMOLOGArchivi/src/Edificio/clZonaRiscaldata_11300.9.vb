@@ -337,7 +337,12 @@ Namespace Edificio
             msg.AppendLine(CStr(IIf(PortataIndiretta.Tipologia = clLocale_Ventilazione_PortataIndiretta.E_Tipologia.ZNR_SERRA, "[ZNR o SERRA]", "[Muro Trombe]")))
             msg.Append("Aw: ")
             msg.AppendLine(CStr(PortataIndiretta.Aw))
-            PortataIndiretta.outVENT.Cind = PortataIndiretta.Aw / locale.A_Finestre
+            ' With no window area the direct flow keeps Cind 1 and the whole total, so this gets 0.
+            If locale.A_Finestre > 0 Then
+                PortataIndiretta.outVENT.Cind = PortataIndiretta.Aw / locale.A_Finestre
+            Else
+                PortataIndiretta.outVENT.Cind = 0.0#
+            End If
             msg.Append("Cind: ")
             msg.AppendLine(CStr(PortataIndiretta.outVENT.Cind))
             PortataIndiretta.outVENT.qvekmn_riferimento = Servizio_Ventilazione.outVENT.qvekmn_riferimento_Totale * PortataIndiretta.outVENT.Cind
