@@ -426,10 +426,12 @@ Namespace Edificio
             On Error Resume Next
 
 
-            ' The "input" subfolder must already exist because StreamWriter does not create
-            ' directories. With errors suppressed, a failed open skips the whole write without
-            ' notice.
+            ' StreamWriter does not create directories, so a missing "input" subfolder is made
+            ' first. Other errors are still skipped: a zone whose branch lists are not made yet,
+            ' as on its first write, gets a file with empty lists, and a failed open skips the
+            ' whole write without notice.
             Dim fileXML = NomeFileXMLUtilizzato_Ramificazioni(folderTemp, Me.Id)
+            System.IO.Directory.CreateDirectory(System.IO.Path.Combine(folderTemp, "input"))
 
             ' This StreamWriter constructor overwrites an existing file, so each save replaces the
             ' previous content completely.
