@@ -619,8 +619,8 @@ Namespace Edificio
 
         ''' <summary>
         ''' Tells whether a room-type choice applies to the category. It is False only for
-        ''' residential E_1_1, for E_1_2 and for E_8, and True for every other value, including
-        ''' categories not listed here.
+        ''' residential E_1_1, for E_1_2 and, in the 2013 table, for E_8, and True for every other
+        ''' value, including categories not listed here.
         ''' </summary>
         Public Shared Function TipologiaAmbiente_Esiste(ByVal bool2013 As Boolean, ByVal classificazione As clProgetto.E_CLASSIFICAZIONE, ByVal subclassificazione As clProgetto.E_SUBCLASSIFICAZIONE) As Boolean
             On Error Resume Next
@@ -628,8 +628,8 @@ Namespace Edificio
             ' exist.
             Dim bool As Boolean = True
 
-            ' Both branches apply the same three rules, so the result does not depend on bool2013
-            ' at present. The flag decides the outcome only if the branches are made to differ.
+            ' The branches differ only for E_8, which has room types in the older table (shared
+            ' with E_5) but none in the 2013 table.
             If bool2013 Then
                 Select Case classificazione
                     Case clProgetto.E_CLASSIFICAZIONE.E_1_1
@@ -653,7 +653,7 @@ Namespace Edificio
                         bool = False
 
                     Case clProgetto.E_CLASSIFICAZIONE.E_8
-                        bool = False
+                        bool = True
 
                 End Select
             End If
