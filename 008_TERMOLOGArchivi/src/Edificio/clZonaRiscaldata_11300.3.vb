@@ -402,9 +402,7 @@ Partial Public Class clZonaRiscaldata_11300
 #Region "Database Oggetto"
     Public Sub readFromDB(ByVal connection As SqlCeConnection, ByVal id As Integer, ByVal recuperaAncheLocali As Boolean, ByVal recuperaAncheDispersioni As Boolean)
 
-        ' Any failing statement below is skipped and execution resumes at the next one. Callers
-        ' never see an exception from this method.
-        On Error Resume Next
+        ' A failing statement below stops the load and its exception reaches the caller.
         Dim connIsMine As Boolean
 
         ' A connection opened here is also closed here. A connection passed in by the caller is
@@ -417,54 +415,57 @@ Partial Public Class clZonaRiscaldata_11300
         ' Also reached when the helper hands back a closed connection. Nothing is then read, and
         ' rooms and settings keep their current values.
         If connection Is Nothing OrElse (connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken) Then Exit Sub
-        Using cmd As SqlCeCommand = connection.CreateCommand
-
-            'Recupero i dati della ZR
-            cmd.CommandText = "SELECT * FROM ZoneRiscaldate WHERE idZona=" & id
-            Dim reader As SqlCeDataReader
-            reader = cmd.ExecuteReader
-            If reader.Read Then
-                ' Rooms are not loaded here. They are read below from the Locali table, and only
-                ' when asked.
-                RecuperaDatiZR_1TABELLA_e_Locali(connection, reader, False, False, False)
-            End If
-
-            reader.Close()
-
-
-            ' The remaining zone settings live in a second table keyed by the same idZona. A
-            ' missing row leaves them as they are.
-            cmd.CommandText = "SELECT * FROM ZoneRiscaldate2 WHERE idZona=" & id
-            reader = cmd.ExecuteReader
-            If reader.Read Then
-                RecuperaDatiZR_2TABELLA(reader)
-            End If
-
-            reader.Close()
-        End Using
-
-
-        ' Cleared even when recuperaAncheLocali is False, so in that case the zone ends up with no
-        ' rooms.
-        Me.collLocali.Clear()
-        'Recupero i dati dei locali..
-        If recuperaAncheLocali Then
+        Try
             Using cmd As SqlCeCommand = connection.CreateCommand
-                cmd.CommandText = "SELECT * FROM Locali WHERE idZona=" & Me.Id
+
+                'Recupero i dati della ZR
+                cmd.CommandText = "SELECT * FROM ZoneRiscaldate WHERE idZona=" & id
                 Dim reader As SqlCeDataReader
                 reader = cmd.ExecuteReader
-                Do While reader.Read
-                    Dim loc As New clLocale_11300(progettoCorrente, folderTemp)
-                    ' recuperaAncheDispersioni is passed on, so each room loads its losses only
+                If reader.Read Then
+                    ' Rooms are not loaded here. They are read below from the Locali table, and only
                     ' when asked.
-                    loc.RecuperaDatiLocale(connection, reader, recuperaAncheDispersioni, False)
-                    Me.collLocali.Add(loc)
-                    loc = Nothing
-                Loop
+                    RecuperaDatiZR_1TABELLA_e_Locali(connection, reader, False, False, False)
+                End If
+
+                reader.Close()
+
+
+                ' The remaining zone settings live in a second table keyed by the same idZona. A
+                ' missing row leaves them as they are.
+                cmd.CommandText = "SELECT * FROM ZoneRiscaldate2 WHERE idZona=" & id
+                reader = cmd.ExecuteReader
+                If reader.Read Then
+                    RecuperaDatiZR_2TABELLA(reader)
+                End If
+
                 reader.Close()
             End Using
-        End If
-        If connIsMine Then connection.Close()
+
+
+            ' Cleared even when recuperaAncheLocali is False, so in that case the zone ends up with no
+            ' rooms.
+            Me.collLocali.Clear()
+            'Recupero i dati dei locali..
+            If recuperaAncheLocali Then
+                Using cmd As SqlCeCommand = connection.CreateCommand
+                    cmd.CommandText = "SELECT * FROM Locali WHERE idZona=" & Me.Id
+                    Dim reader As SqlCeDataReader
+                    reader = cmd.ExecuteReader
+                    Do While reader.Read
+                        Dim loc As New clLocale_11300(progettoCorrente, folderTemp)
+                        ' recuperaAncheDispersioni is passed on, so each room loads its losses only
+                        ' when asked.
+                        loc.RecuperaDatiLocale(connection, reader, recuperaAncheDispersioni, False)
+                        Me.collLocali.Add(loc)
+                        loc = Nothing
+                    Loop
+                    reader.Close()
+                End Using
+            End If
+        Finally
+            If connIsMine Then connection.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -473,25 +474,27 @@ Partial Public Class clZonaRiscaldata_11300
     ''' </summary>
     Public Sub readFromDB_SoloDistribuzione_1TABELLA(ByVal id As Integer)
 
-        On Error Resume Next
         Dim connection As SqlCeConnection = clHelperDBSqlCE.getConnection(nomeDB)
+        Try
 
 
-        Using cmd As SqlCeCommand = connection.CreateCommand
+            Using cmd As SqlCeCommand = connection.CreateCommand
 
-            'Recupero i dati della ZR
-            cmd.CommandText = "SELECT * FROM ZoneRiscaldate WHERE idZona=" & id
-            Dim reader As SqlCeDataReader
-            reader = cmd.ExecuteReader
-            If reader.Read Then
-                RecuperaDatiZR_Distribuzione_ACS_1TABELLA(reader)
-            End If
+                'Recupero i dati della ZR
+                cmd.CommandText = "SELECT * FROM ZoneRiscaldate WHERE idZona=" & id
+                Dim reader As SqlCeDataReader
+                reader = cmd.ExecuteReader
+                If reader.Read Then
+                    RecuperaDatiZR_Distribuzione_ACS_1TABELLA(reader)
+                End If
 
-            reader.Close()
-        End Using
+                reader.Close()
+            End Using
 
 
-        connection.Close()
+        Finally
+            If connection IsNot Nothing Then connection.Close()
+        End Try
     End Sub
 
 
