@@ -54,9 +54,8 @@ Partial Public Class clZonaRiscaldata_11300
     End Function
 
     Public Overloads Function writeOnDB(connection As System.Data.SqlServerCe.SqlCeConnection, nomeDB As String) As Boolean
-        ' Errors are skipped and execution goes on, so True can come back even if one of the
-        ' writes raised an error.
-        On Error Resume Next
+        ' An error in any of the writes stops the remaining writes and the function returns False.
+        On Error GoTo ErroreScrittura
 
         Dim conn As System.Data.SqlServerCe.SqlCeConnection
         Dim bCloseRequired As Boolean
@@ -90,6 +89,9 @@ Partial Public Class clZonaRiscaldata_11300
 
         If bCloseRequired Then connection.Close()
         Return True
+ErroreScrittura:
+        If bCloseRequired AndAlso connection IsNot Nothing Then connection.Close()
+        Return False
     End Function
 
 
@@ -98,7 +100,7 @@ Partial Public Class clZonaRiscaldata_11300
     'TABELLA 1 
     ' scrittura su DB accessorio zonedistribuzione 
     Public Function WriteOnDB_SoloDistribuzione_1TABELLA(nomeDB As String) As Boolean
-        On Error Resume Next
+        On Error GoTo ErroreScrittura
 
         ' This method always opens its own connection and closes it after the single statement.
         Dim conn As System.Data.SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDB)
@@ -117,6 +119,9 @@ Partial Public Class clZonaRiscaldata_11300
         conn.Close() 'disconnetto
 
         Return True
+ErroreScrittura:
+        If conn IsNot Nothing Then conn.Close()
+        Return False
     End Function
 #End Region
 
