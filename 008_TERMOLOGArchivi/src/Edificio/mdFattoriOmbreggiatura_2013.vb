@@ -233,10 +233,10 @@ Namespace Edificio
 
             ' Shared boundaries belong to two cases and the first match wins, so 38 falls in the
             ' 36-38 band. The interpolation then reaches the band's upper value exactly, giving
-            ' the tabulated figure. Only latitudes 36 to 46 select a band.
+            ' the tabulated figure. Latitudes outside 36 to 46 use the nearest edge band.
             Select Case Latitudine
 
-                Case 36 To 38
+                Case Is <= 38
                     LimiteLatitudine_Inf = 36
                     LimiteLatitudine_Sup = 38
 
@@ -255,7 +255,7 @@ Namespace Edificio
                     LimiteLatitudine_Inf = 42
                     LimiteLatitudine_Sup = 44
 
-                Case 44 To 46
+                Case Is >= 44
 
                     LimiteLatitudine_Inf = 44
                     LimiteLatitudine_Sup = 46
