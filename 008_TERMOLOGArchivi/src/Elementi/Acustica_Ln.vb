@@ -32,7 +32,7 @@ Public Class Acustica_Ln
     Public RadioSpettro As Boolean
 
     ''' <summary>
-    ''' Lowers the reference curve 1 dB per pass until the sum of positive (reference − measured)
+    ''' Raises the reference curve 1 dB per pass until the sum of positive (measured − reference)
     ''' differences is at most 32 dB (thirds) or 10 dB (octaves). Rw is then read at index 7
     ''' (thirds, base 60) or index 2 (octaves, base 65). Example: if the first accepted shift is +3,
     ''' thirds give Rw = 63.
@@ -108,28 +108,28 @@ ND1:        n = 4
         Dim SommaScartiCorrente As Double
         'TRASLAZIONE PER L'OTTIMIZZAZIONE
         For i = 0 To n
-            ' The search starts 167 dB above the base curve and moves down, so the first shift
-            ' within the limit is the highest one.
-            vl(i) += 167.0
+            ' The search starts 167 dB below the base curve and moves up, so the first shift
+            ' within the limit is the lowest one.
+            vl(i) -= 167.0
         Next
         Dim SommaScartiMinima As Double = Double.MaxValue
         Do
             SommaScartiCorrente = 0.0
             For i = 0 To n
                 If Not bandeottava Then
-                    If vl(i) - vf(i) > 0.0 Then
-                        SommaScartiCorrente += vl(i) - vf(i)
+                    If vf(i) - vl(i) > 0.0 Then
+                        SommaScartiCorrente += vf(i) - vl(i)
                     End If
                 Else
-                    If vl(i) - vfb(i) > 0.0 Then
-                        SommaScartiCorrente += vl(i) - vfb(i)
+                    If vfb(i) - vl(i) > 0.0 Then
+                        SommaScartiCorrente += vfb(i) - vl(i)
                     End If
                 End If
             Next
             'SE LA SOMMA DEGLI SCARTI È PIÙ PICCOLA DI TH E DIVERSA DA ZERO SIGNIFICA CHE ABBIAMO SCOVATO L'RW
-            'TRASLARE LA CURVA DI RIFERIMENTO ALL'INDIETRO DI 1DB
+            'TRASLARE LA CURVA DI RIFERIMENTO IN AVANTI DI 1DB
             For i = 0 To n
-                vl(i) -= 1
+                vl(i) += 1
             Next
             ' A zero sum here exits without setting Rw. One pass lowers the sum by at most 1 dB
             ' per band, so it cannot drop from above the limit to zero; zero can only come on the
@@ -138,9 +138,9 @@ ND1:        n = 4
                 'SE LA DIFFERENZA TRA LA SOMMA DEGLI SCARTI ATTUALMENTE CALCOLATA E QUELLA RISPETTO A CUI SI VA'
                 'A FAR RIFERIMENTO È MAGGIORE DEI N DB RICHIESTI SI IMPOSTA TALE DIFFERENZA A 0
                 If (SommaScartiMinima > SommaScartiCorrente) And SommaScartiCorrente <> 0.0 Then
-                    'TRASLARE LA CURVA DI RIFERIMENTO IN AVANTI DI 1DB
+                    'TRASLARE LA CURVA DI RIFERIMENTO ALL'INDIETRO DI 1DB
                     For i = 0 To n
-                        vl(i) += 1
+                        vl(i) -= 1
                     Next
                     'una volta fatta la saturazione anche del valore corrispondente viene visualizzato la differenza tra l'intersezione delle due in dB
                     SommaScartiMinima = SommaScartiCorrente      'ESCO E MEMORIZZO L'INDICE IN F(N)
@@ -242,6 +242,7 @@ ND1:        n = 4
         combo.Items.Add("UNI 12354-2:2017 formula B.6")
 
         If FormuleUtente Is Nothing Then FormuleUtente = New List(Of Formula)
+        FormuleUtente.Clear()
         For i As Integer = 0 To f.Count - 1
             If f(i).Ln = True Then
                 If first Then
@@ -272,9 +273,15 @@ ND1:        n = 4
                     ' Rounds to one decimal by formatting and reparsing in the current culture.
                     Me.Rw = CDbl((164 - 35 * Math.Log10(Me.massa)).ToString("0.0"))
                 End If
+            ElseIf id = 1 Then
+                ' Formula B.6 is B.5 lowered by 4 dB, with the same mass range.
+                formula_Commento = My.Resources.UNI_12354_2_La_massa_deve_esse
+                If Me.massa >= 100 And Me.massa <= 600 Then
+                    Me.Rw = CDbl((160 - 35 * Math.Log10(Me.massa)).ToString("0.0"))
+                End If
             Else
-                Rw = FormuleUtente(id).Calcola(massa, 0, 0)
-                Me.formula_Commento = FormuleUtente(id).Valida
+                Rw = FormuleUtente(id - 3).Calcola(massa, 0, 0)
+                Me.formula_Commento = FormuleUtente(id - 3).Valida
             End If
         End If
     End Sub
