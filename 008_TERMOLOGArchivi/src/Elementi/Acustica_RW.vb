@@ -555,8 +555,8 @@ ND1:        n = 4
                     ' No matching name leaves rw and formula_Commento unchanged.
                     Case -1
                     Case Else
-                        Me.rw = FormuleUtente.Item(indice).Calcola(massa, d, e)
-                        formula_Commento = FormuleUtente.Item(indice).Valida
+                        Me.rw = FormuleUtente.Item(indice - nz - 1).Calcola(massa, d, e)
+                        formula_Commento = FormuleUtente.Item(indice - nz - 1).Valida
                 End Select
             ElseIf Me.leggera And Not Me.doppia Then
                 ' Lunghezza requires e > 0 and Profondita requires d > 0; both are checked after
@@ -575,16 +575,26 @@ ND1:        n = 4
                     Case 2
                         Me.rw = 20 * Math.Log10(Me.massa) + 10 * Math.Log10(Me.d) + Me.e + 10
                         formula_Commento = ""
-                    Case 3
+                    Case Else
+                        Me.rw = FormuleUtente.Item(indice - nz - 1).Calcola(massa, d, e)
+                        formula_Commento = FormuleUtente.Item(indice - nz - 1).Valida
+                End Select
+
+            ElseIf Me.leggera And Me.doppia Then
+                Lunghezza = True
+                Profondita = True
+
+                Select Case indice
+                    Case 0
                         Me.rw = 20 * Math.Log10(Me.massa) + 10 * Math.Log10(Me.d) + Me.e + 5
                         formula_Commento = "La relazione vale per le pareti leggere con massa < 70-80 kg/m² e d < 25-30 cm."
-                    Case 4
+                    Case 1
                         Me.rw = 20 * Math.Log10(Me.massa) + 10 * Math.Log10(Me.d) + Me.e + 12
                         formula_Commento = "La relazione vale per le pareti leggere con massa < 70-80 kg/m² e d < 25-30 cm."
 
                     Case Else
-                        Me.rw = FormuleUtente.Item(indice).Calcola(massa, d, e)
-                        formula_Commento = FormuleUtente.Item(indice).Valida
+                        Me.rw = FormuleUtente.Item(indice - nz - 1).Calcola(massa, d, e)
+                        formula_Commento = FormuleUtente.Item(indice - nz - 1).Valida
                 End Select
 
             ElseIf Not Me.leggera And Me.doppia Then
@@ -607,8 +617,8 @@ ND1:        n = 4
                         Me.rw = 26.1 * Math.Log10(Me.massa) - 8.4
                         formula_Commento = "Massa superficiale > 80 e < 300 kg/m²."
                     Case Else
-                        Me.rw = FormuleUtente.Item(indice).Calcola(massa, d, e)
-                        formula_Commento = FormuleUtente.Item(indice).Valida
+                        Me.rw = FormuleUtente.Item(indice - nz - 1).Calcola(massa, d, e)
+                        formula_Commento = FormuleUtente.Item(indice - nz - 1).Valida
                 End Select
             End If
 
@@ -624,8 +634,8 @@ ND1:        n = 4
                     Me.rw = 23 * Math.Log10(Me.massa) - 8
                     formula_Commento = "Massa superficiale > 250 e < 500 kg/m²."
                 Case Else
-                    Me.rw = FormuleUtente.Item(indice).Calcola(massa, d, e)
-                    formula_Commento = FormuleUtente.Item(indice).Valida
+                    Me.rw = FormuleUtente.Item(indice - nz - 1).Calcola(massa, d, e)
+                    formula_Commento = FormuleUtente.Item(indice - nz - 1).Valida
             End Select
         End If
 
