@@ -45,12 +45,19 @@ Public Class AnagraficaPerStampa
         Dim LoadSettings1 As New TXTextControl.LoadSettings
 
         LoadSettings1.ApplicationFieldFormat = CType(7, TXTextControl.ApplicationFieldFormat)
+        Err.Clear()
         ' The extension test ignores case. Any name that does not end in .docx goes to the binary
         ' Word reader.
         If nomeTemplate.ToLower.EndsWith(".docx") Then
             Txt.Load(nomeTemplate, TXTextControl.StreamType.WordprocessingML, LoadSettings1)
         Else
             Txt.Load(nomeTemplate, TXTextControl.StreamType.MSWord, LoadSettings1)
+        End If
+        If Err.Number <> 0 Then
+            Dim erroreCaricamento As Exception = Err.GetException()
+            On Error GoTo 0
+            Txt.Dispose()
+            Throw erroreCaricamento
         End If
 
         For Each campo As TXTextControl.ApplicationField In Txt.ApplicationFields
