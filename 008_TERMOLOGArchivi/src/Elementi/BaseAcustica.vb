@@ -368,6 +368,7 @@ Namespace Elementi
                 Else
 
                 End If
+                myrw.Close()
             End Using
 
         End Sub
@@ -802,18 +803,20 @@ Namespace Elementi
                     ' carries these values even when no existing row is found.
                     IdStruttura = _ID
                     Tipo = _tipo
-                    Dim query = "SELECT id FROM Acustica WHERE idStruttura = @idStruttura"
+                    Dim query = "SELECT id FROM Acustica WHERE idStruttura = @idStruttura AND tipo = @tipo"
                     cmd.CommandText = query
                     cmd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("@idStruttura", SqlDbType.Int)).Value = _ID
+                    cmd.Parameters.Add(New System.Data.SqlServerCe.SqlCeParameter("@tipo", SqlDbType.Int)).Value = CInt(_tipo)
                     ' ExecuteScalar returns Nothing when no row matches, and CInt(Nothing) is 0,
                     ' which sends writeOnDB down the INSERT branch. With several matching rows,
                     ' the first row's id is used.
                     Id = CInt(cmd.ExecuteScalar())
                     ' The connection is passed on, so the inner writeOnDB does not close it and
-                    ' the caller keeps ownership. Its result (the row id, or 0 after a logged
-                    ' failure) is not used. ris becomes False only when something in this Try
-                    ' throws, such as the lookup.
+                    ' the caller keeps ownership. Its result is the row id, or 0 after a logged
+                    ' failure. ris becomes False when that result is 0 or when something in this
+                    ' Try throws, such as the lookup.
                     Dim ris1 = writeOnDB(connection)
+                    If ris1 = 0 Then ris = False
                 Catch ex As Exception
                     TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
                     ris = False
