@@ -146,7 +146,7 @@ Public Class Bollitore
 
 
     Private Function RecuperaDatiFromRow(row As DataRow) As Boolean
-        ' False is returned only here, for a missing row or one with no columns.
+        ' False is returned for a missing row, one with no columns, or a value that cannot be read.
         If (row Is Nothing OrElse row.Table.Columns.Count = 0) Then
             Return False
         End If
@@ -168,7 +168,7 @@ Public Class Bollitore
             Return True
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
-            Return True
+            Return False
         End Try
     End Function
 
@@ -178,7 +178,7 @@ Public Class Bollitore
 
     Public Function WriteOnDB(nomeDB As String) As Boolean
 
-        On Error Resume Next
+        Try
         ' A missing file returns False before any command is built.
         If Not IO.File.Exists(nomeDB) Then
             Return False
@@ -210,7 +210,10 @@ Public Class Bollitore
                 ArchivioGenerale.DABollitori.Update(nomeDB, SqlComm)
             End If
         End Using
-
+        Catch ex As Exception
+            LogWriter.Log.WriteException(ex)
+            Return False
+        End Try
 
         Return True
     End Function
