@@ -152,7 +152,7 @@ Namespace Elementi
                     esito = True
                 Catch ex As Exception
                     LogWriter.Log.WriteException(ex)
-                    esito = True
+                    esito = False
                 End Try
             End If
             Return esito
@@ -166,7 +166,7 @@ Namespace Elementi
         End Function
 
         Public Function WriteOnDB(nomeDB As String) As Boolean
-            On Error Resume Next
+            Try
             ' If the database file is missing, the result is False and no command is built.
             If Not System.IO.File.Exists(nomeDB) Then
                 WriteOnDB = False
@@ -202,6 +202,10 @@ Namespace Elementi
                 End If
             End Using
             WriteOnDB = True
+            Catch ex As Exception
+                LogWriter.Log.WriteException(ex)
+                WriteOnDB = False
+            End Try
         End Function
 
     End Class
