@@ -37,9 +37,9 @@ Public Class ComunePerStampa
     End Sub
 
     Public Sub Stampa()
-        ' Any failing statement is skipped and the next one runs, so a failed load or fill still
-        ' reaches the save.
-        On Error Resume Next
+        ' A failed load, a missing target path or a failed save is raised to the caller. A field
+        ' that cannot be filled keeps its template text.
+        If String.IsNullOrEmpty(NomeFileFinale) Then Throw New InvalidOperationException("NomeFileFinale non impostato.")
         Using txText As New TXTextControl.TextControl
             ' The control is never placed on a form, so its handle is created here before loading.
             txText.CreateControl()
@@ -48,6 +48,7 @@ Public Class ComunePerStampa
             '//Carica il file 
 
             CaricaFile(txText, nomeTemplate, False)
+            If txText.Text.Length = 0 Then Throw New IO.IOException("Impossibile caricare il modello: " & nomeTemplate)
             '**********************************************************************************************
 
             SostituisciCampiComune(txText)
