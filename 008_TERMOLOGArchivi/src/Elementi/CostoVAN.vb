@@ -32,7 +32,7 @@ Public Class CostoVAN
 
     ''' <summary>
     ''' Friend so CostiVAN can fill items from the rows of one query. An error inside the Try is
-    ''' logged and True is still returned.
+    ''' logged and False is returned.
     ''' </summary>
     Friend Function RecuperaDatiFromRow(row As DataRow) As Boolean
         If row Is Nothing OrElse row.Table.Columns.Count = 0 Then Return False
@@ -48,6 +48,7 @@ Public Class CostoVAN
 
         Catch ex As Exception
             Strumenti.LogWriter.Log.WriteException(ex)
+            Return False
         End Try
         Return True
     End Function
