@@ -198,8 +198,8 @@ Namespace Elementi
           ' This value is replaced just below, depending on ID.
           params.Item("@RicavatoDa").Value = Strumenti.Programma.RicavatoDaUtente()
           params.Item("@Preferito").Value = Preferito
-          ' An empty note is passed as Nothing instead of an empty string.
-          params.Item("@Note").Value = IIf(String.IsNullOrEmpty(Note), Nothing, Note)
+          ' An empty note is passed as a database null instead of an empty string.
+          params.Item("@Note").Value = IIf(String.IsNullOrEmpty(Note), DBNull.Value, Note)
           params.Item("@Immagine").Value = Immagine
 
           ' A new record (ID 0) takes the current user's origin. An existing record keeps the
