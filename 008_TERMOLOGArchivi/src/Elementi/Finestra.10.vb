@@ -124,7 +124,7 @@ Namespace Elementi
                     End If
                     vol_singolo_vetro += opaca.Materiali(i).Spessore / 1000
                 Next
-                SUPER_VolumeVetro += vol_singolo_vetro * Me.primoGeometria.Ag
+                SUPER_VolumeVetro += vol_singolo_vetro * Me.secondoGeometria.Ag
             End If
             Return SUPER_VolumeVetro
         End Function
@@ -156,7 +156,7 @@ Namespace Elementi
                     If opaca.Materiali(i).Ro > 100 Then Continue For
                     vol_singolo_vetro += opaca.Materiali(i).Spessore / 1000
                 Next
-                SUPER_VolumeVetro += vol_singolo_vetro * Me.primoGeometria.Ag
+                SUPER_VolumeVetro += vol_singolo_vetro * Me.secondoGeometria.Ag
             End If
             Return SUPER_VolumeVetro
         End Function
@@ -328,6 +328,8 @@ Namespace Elementi
             ' The file name depends only on the id, so a new preview replaces the previous one for
             ' that window.
             immagine.Save(getNomeImmagine(id))
+            g.Dispose()
+            immagine.Dispose()
         End Sub
 
         Public Function getNomeImmagine() As String
