@@ -436,6 +436,7 @@ Namespace Elementi
 
                         ' An Id of 0 means the element has no row yet, so it is inserted.
                         If Id = 0 Then
+                            If GUID = "" Then GUID = System.Guid.NewGuid.ToString
                             writeOnDB_Insert(qry)
                         Else
                             writeOnDB_Update(qry, False)
@@ -451,8 +452,8 @@ Namespace Elementi
                     saveDataOnRecord(c, Not NonAggiornareData)
                     c.ExecuteNonQuery()
 
-                    ' A positive Id is returned as it is, without querying the table again.
-                    If Id > 0 Then
+                    ' After an update, a positive Id is returned as it is, without querying the table again.
+                    If Id > 0 AndAlso c.CommandText.StartsWith("UPDATE", StringComparison.Ordinal) Then
                         Return Id
                     Else
 
