@@ -104,8 +104,9 @@ Partial Public Class Finestra
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c61", SqlDbType.Bit)).Value = Me.IndicatiDallUtenteValoriFinali
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c62", SqlDbType.NVarChar)).Value = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Me.immagine, False)
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c63", SqlDbType.NVarChar)).Value = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Me.Note, False)
-        ' DataModifica is written with whatever value the object holds. This method does not set
-        ' it.
+        ' DataModifica is set to the current time when modificaData is true. Otherwise it is
+        ' written with whatever value the object holds.
+        If modificaData Then Me.DataModifica = Now
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c64", SqlDbType.DateTime)).Value = Me.DataModifica
         ' Anno_Struttura and IndiceZona_Struttura are stored as integers. The Int parameter type
         ' fixes how the column receives them.
