@@ -204,13 +204,13 @@ Namespace Elementi
                     ReDim vetro.punti(3)
 
                     lararia = (geometria.Larghezza2 - slsL - slsR) * scala
-                    ' altarria here is the offset from d of the pane's bottom edge, not the pane's
-                    ' height.
+                    ' altarria here is the offset of the pane's bottom edge from the top of the
+                    ' main window, not the pane's height.
                     altarria = scala * (geometria.Altezza - geometria.SpessInf)
 
 
-                    vetro.punti(0) = New PointF(c + slsL * scala, d + geometria.SpessSup * scala)
-                    vetro.punti(1) = New PointF(c + slsL * scala + lararia, d + geometria.SpessSup * scala)
+                    vetro.punti(0) = New PointF(c + slsL * scala, d + altsopraluce * scala + geometria.SpessSup * scala)
+                    vetro.punti(1) = New PointF(c + slsL * scala + lararia, d + altsopraluce * scala + geometria.SpessSup * scala)
 
                     ' At the bottom edge the slope adds SpessInf * tang_alfa, measured from the
                     ' bottom corners, which lie bsup outside the top edge. Example: widths 120 and
@@ -218,8 +218,8 @@ Namespace Elementi
                     ' offsets are 4.099 and the bottom-left glass x is -20 + 6.099 = -13.90.
                     slsL = geometria.SpessLatSinistro / cos_alfa + geometria.SpessInf * tang_alfa
                     slsR = geometria.SpessLatDestro / cos_alfa + geometria.SpessInf * tang_alfa
-                    vetro.punti(2) = New PointF(c + (-bsup + geometria.Larghezza - slsR) * scala, d + altarria)
-                    vetro.punti(3) = New PointF(c + (-bsup + slsL) * scala, d + altarria)
+                    vetro.punti(2) = New PointF(c + (-bsup + geometria.Larghezza - slsR) * scala, d + altsopraluce * scala + altarria)
+                    vetro.punti(3) = New PointF(c + (-bsup + slsL) * scala, d + altsopraluce * scala + altarria)
 
                     poligoniinterni.Add(vetro)
 
@@ -738,8 +738,9 @@ Namespace Elementi
                     ' bottom.
                     d += r * Math.Sin(thetamax)
 
-                    ' 17 steps of thetamax/16 end exactly on the crown. The second arc starts at
-                    ' the mirrored angle from the right-hand centre.
+                    ' 17 steps of thetamax/16 end exactly on the crown. The second arc starts one
+                    ' step of thetamax/15 past the mirrored angle from the right-hand centre and
+                    ' ends on the springing point.
                     For i = 1 To geometria.numLati / 4 + 1
                         poligonoesterno.punti(i) = New PointF(c + r * Math.Cos(ang), d - r * Math.Sin(ang))
                         ang += theta
@@ -747,7 +748,8 @@ Namespace Elementi
                         ' dimension point.
                         minimo = Math.Min(minimo, poligonoesterno.punti(i).Y)
                     Next
-                    ang = Math.PI / 2 + Math.Asin(scala * geometria.Larghezza / 6 / r)
+                    theta = thetamax / (geometria.numLati / 4 - 1)
+                    ang = Math.PI / 2 + Math.Asin(scala * geometria.Larghezza / 6 / r) + theta
                     c += geometria.Larghezza / 3 * scala
                     For i = geometria.numLati / 4 + 2 To geometria.numLati / 2
                         poligonoesterno.punti(i) = New PointF(c + r * Math.Cos(ang), d - r * Math.Sin(ang))
@@ -831,7 +833,7 @@ Namespace Elementi
                     d -= (geometria.Altezza - geometria.Altezza2) * scala
                     AggiungiPunto(puntiy, d)
 
-                    ang = Math.PI - 2 * Math.Atan(scala * geometria.Larghezza / 2 / dgeom)
+                    ang = Math.PI / 2 - Math.Atan(scala * geometria.Larghezza / 2 / dgeom)
                     theta = (Math.PI - 2 * ang) / (geometria.numLati / 2)
 
                     'qui pizzo l'arco esterno
@@ -846,7 +848,7 @@ Namespace Elementi
                     AggiungiPunto(puntiy, d + dgeom - R2 + geometria.SpessSup * scala)
 
                     'qui pizzo l'arco interno
-                    ang = Math.PI - 2 * Math.Atan(Math.Sqrt(Math.Pow(X2, 2) - Math.Pow(dgeom, 2)) / dgeom)
+                    ang = Math.PI / 2 - Math.Atan(Math.Sqrt(Math.Pow(X2, 2) - Math.Pow(dgeom, 2)) / dgeom)
                     theta = (Math.PI - 2 * ang) / (geometria.numLati / 2)
 
                     For i = 1 To geometria.numLati / 2
@@ -895,8 +897,8 @@ Namespace Elementi
                     ' from the outer ones.
                     interna.punti(0) = New PointF(c, d + geometria.SpessSup / cos_alfa * scala)
                     interna.punti(1) = New PointF(c + ox_triangolo, d + geometria.SpessSup / cos_alfa * scala + ox_triangolo * tang_alfa)
-                    interna.punti(2) = New PointF(c + ox_triangolo, d + geometria.Altezza * scala - geometria.SpessSup * scala)
-                    interna.punti(3) = New PointF(c - ox_triangolo, d + geometria.Altezza * scala - geometria.SpessSup * scala)
+                    interna.punti(2) = New PointF(c + ox_triangolo, d + geometria.Altezza * scala - geometria.SpessInf * scala)
+                    interna.punti(3) = New PointF(c - ox_triangolo, d + geometria.Altezza * scala - geometria.SpessInf * scala)
                     interna.punti(4) = New PointF(c - ox_triangolo, d + geometria.SpessSup / cos_alfa * scala + ox_triangolo * tang_alfa)
 
                     poligoniinterni.Add(interna)
