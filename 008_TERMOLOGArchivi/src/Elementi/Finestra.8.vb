@@ -336,12 +336,16 @@ Namespace Elementi
                 If primoGeometria.SopraluceOpaco = True Then
                     CLsopraluce1 = primoGeometria.LambdaSopraluce / primoGeometria.SpessoreSopraluce
                     Ag21 = Ag21 + primoGeometria.Agu
+                    Ag1t = Ag1t - primoGeometria.Agu
+                    Ag1A = Ag1A + primoGeometria.Agu + primoGeometria.Afu
                 End If
             End If
             If primoGeometria.Sottoluce = True Then
                 If primoGeometria.SottoluceOpaco = True Then
                     CLsottoluce1 = primoGeometria.LambdaSottoluce / primoGeometria.SpessoreSottoluce
                     Ag21 = Ag21 + primoGeometria.Agd
+                    Ag1t = Ag1t - primoGeometria.Agd
+                    Ag1A = Ag1A + primoGeometria.Agd + primoGeometria.Afd
                 End If
             End If
             UW1 = (Ag1t * primoVetro.Ug + primoGeometria.Af * primoTelaio.Uf + primoGeometria.lg * primoVetro.psiG) / (primoGeometria.Af + Ag1t)
