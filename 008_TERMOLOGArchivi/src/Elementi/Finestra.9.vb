@@ -350,11 +350,12 @@ Partial Public Class Finestra
             ' The list is always replaced, so associations from an earlier load are dropped. It
             ' stays empty when no project is open or the reader comes back closed.
             Finestre_Associazioni = New List(Of E_ASSOCIAZIONE)
-            If rsF.IsClosed = False Then
+            If rsF IsNot Nothing AndAlso rsF.IsClosed = False Then
                 If progettoCorrente IsNot Nothing Then
                     Dim s As E_ASSOCIAZIONE
                     Dim st As TERMOLOG.Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE
                     Do While rsF.Read
+                        s = New E_ASSOCIAZIONE
                         ' The linked structure is looked up in the current project by type and id.
                         st = progettoCorrente.IstanzaProprieta.RecuperaStruttura(rsF("tipostruttura"), rsF("IDstruttura"), False)
                         ' When the structure is not in the project, only the raw id and type from
@@ -389,7 +390,7 @@ Partial Public Class Finestra
                 End If
             End If
             ' The reader is closed explicitly; the Using block disposes only the command.
-            rsF.Close()
+            If rsF IsNot Nothing Then rsF.Close()
         End Using
 
 
