@@ -145,8 +145,8 @@ Public Class FinestraPerStampa
         Dim dbDataSet As DataSet
 
         ' The text is a semicolon-separated list of integers. Only fields 0, 1 and 3 are read,
-        ' plus fields 11 and 12 when there are more than 11 fields. A shorter list leaves colour
-        ' and transparency at their current values.
+        ' plus field 11 when there are more than 11 fields and field 12 when there are more than
+        ' 12. A shorter list leaves colour and transparency at their current values.
         If Me.testoSchermatureMobili <> "" Then
             Dim parametri() As String
             parametri = Split(testoSchermatureMobili, ";")
@@ -156,7 +156,7 @@ Public Class FinestraPerStampa
             If parametri.Length > 8 Then
                 If parametri.Length > 11 Then
                     Me.cmbColore_SelectedIndex = CInt(parametri(11))
-                    Me.cmbTrasparenza_SelectedIndex = CInt(parametri(12))
+                    If parametri.Length > 12 Then Me.cmbTrasparenza_SelectedIndex = CInt(parametri(12))
                 End If
             End If
 
@@ -210,6 +210,7 @@ Public Class FinestraPerStampa
             Dim finestraDisegno As New FinestraPerDisegno(Me.Id, Me.NomeDB, progettoCorrente, folderTemp)
             finestraDisegno.disegna(grafica, 300, 250, True, False, False)
             finestraDisegno = Nothing
+            grafica.Dispose()
             immagineFinestra.Save(PathFinestraDWG, ImageFormat.Bmp)
             immagineFinestra.Dispose()
         End If
@@ -251,6 +252,7 @@ Public Class FinestraPerStampa
             Dim finestraDisegno As New FinestraPerDisegno(Me.Id, Me.NomeDB, progettoCorrente, folderTemp)
             finestraDisegno.disegna(grafica, 300, 250, True, True, False)
             finestraDisegno = Nothing
+            grafica.Dispose()
             immagineFinestra.Save(PathFinestraDWG, ImageFormat.Bmp)
             immagineFinestra.Dispose()
 
@@ -277,6 +279,7 @@ Public Class FinestraPerStampa
 
 
         doc.MailMerge.ExecuteNestedGroup(dbDataSet, dataSource)
+        Dim tabellaImmagini As DataTable = dbDataSet.Tables("tab_DatiSerr")
 
 
         ' Each section gets a fresh DataSet, and the shared dataSource is cleared, so only one
@@ -299,21 +302,21 @@ Public Class FinestraPerStampa
 
         dbDataSet.Tables("tab_AreaPerimetro").Rows.Add(Format(Me.primoGeometria.Larghezza, "#,##0"),
                                    Format(Me.primoGeometria.Altezza, "#,##0"),
-                                   Format(Me.primoGeometria.Af, "#,##0.000"),
+                                   Format(Me.primoGeometria.Ag + Me.primoGeometria.Af, "#,##0.000"),
                                    Format(Me.primoGeometria.lg, "#,##0.000"),
                                    IIf(Me.Doppio, "Primo serramento", ""),
                                    Format(Me.primoGeometria.Ag, "#,##0.000"),
-                                   Format(Me.primoGeometria.Ag + Me.primoGeometria.Af, "#,##0.000"))
+                                   Format(Me.primoGeometria.Af, "#,##0.000"))
 
 
         If Doppio Then
             dbDataSet.Tables("tab_AreaPerimetro").Rows.Add(Format(Me.secondoGeometria.Larghezza, "#,##0"),
                                            Format(Me.secondoGeometria.Altezza, "#,##0"),
-                                           Format(Me.secondoGeometria.Af, "#,##0.000"),
+                                           Format(Me.secondoGeometria.Ag + Me.secondoGeometria.Af, "#,##0.000"),
                                            Format(Me.secondoGeometria.lg, "#,##0.000"),
                                            "Secondo serramento",
                                            Format(Me.secondoGeometria.Ag, "#,##0.000"),
-                                           Format(Me.secondoGeometria.Ag + Me.secondoGeometria.Af, "#,##0.000"))
+                                           Format(Me.secondoGeometria.Af, "#,##0.000"))
         End If
 
         doc.MailMerge.ExecuteNestedGroup(dbDataSet, dataSource)
@@ -824,6 +827,10 @@ Public Class FinestraPerStampa
         doc.Save(NomeFileFinale)
 
         doc.Close()
+
+        For Each riga As DataRow In tabellaImmagini.Rows
+            If TypeOf riga("SchemaSerr") Is Image Then CType(riga("SchemaSerr"), Image).Dispose()
+        Next
 
     End Sub
 
