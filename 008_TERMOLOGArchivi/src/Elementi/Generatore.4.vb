@@ -424,7 +424,7 @@ Namespace Elementi
                 Case E_TIPOVENTILATORE.VENTILATORE_GASOLIO
                     Testo_Ventilatore = "Ad aria comburente ed ausiliari bruciatore (gasolio)"
                 Case E_TIPOVENTILATORE.VENTILATORE_OLIO_COMBUSTIBILE_CON
-                    Testo_Ventilatore = "Ad aria comburente ed ausiliari bruciatore (olio combustibile) senza riscaldatore"
+                    Testo_Ventilatore = "Ad aria comburente ed ausiliari bruciatore (olio combustibile) con riscaldatore"
             End Select
         End Function
 
