@@ -33,25 +33,25 @@ Partial Public Class Generatore
             istanzaGeneratore.Combustibile = Testo_Combustibile(.Combustibile)
 
 
-            ' Values below are written to Cogeneratori(0), so this newly added unit receives them
-            ' only when the list was empty on entry.
+            ' Values below are written to the last unit of the list, which is this newly added one.
             istanzaGeneratore.Cogeneratori.Add(New clSingoloCogeneratore(ClGlobal.folderTemp, "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H))
+            Dim idxNuovo As Integer = istanzaGeneratore.Cogeneratori.Count - 1
 
 
             ' This temporary unit only parses the stored XML; it is never added to the project.
             Dim SingoloCogeneratore As New clSingoloCogeneratore("", "", cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
             SingoloCogeneratore.FromXMLNew(.Cogeneratore)
 
-            istanzaGeneratore.Cogeneratori(0).Combustibile = SingoloCogeneratore.Combustibile
-            istanzaGeneratore.Cogeneratori(0).T_CG_out_max = SingoloCogeneratore.T_CG_out_max
-            istanzaGeneratore.Cogeneratori(0).T_d_out_avg = SingoloCogeneratore.T_d_out_avg
+            istanzaGeneratore.Cogeneratori(idxNuovo).Combustibile = SingoloCogeneratore.Combustibile
+            istanzaGeneratore.Cogeneratori(idxNuovo).T_CG_out_max = SingoloCogeneratore.T_CG_out_max
+            istanzaGeneratore.Cogeneratori(idxNuovo).T_d_out_avg = SingoloCogeneratore.T_d_out_avg
 
-            istanzaGeneratore.Cogeneratori(0).Fi_CG_ter_out_nom = SingoloCogeneratore.Fi_CG_ter_out_nom
-            istanzaGeneratore.Cogeneratori(0).Fi_el_nom = SingoloCogeneratore.Fi_el_nom
+            istanzaGeneratore.Cogeneratori(idxNuovo).Fi_CG_ter_out_nom = SingoloCogeneratore.Fi_CG_ter_out_nom
+            istanzaGeneratore.Cogeneratori(idxNuovo).Fi_el_nom = SingoloCogeneratore.Fi_el_nom
 
-            istanzaGeneratore.Cogeneratori(0).eta_el = SingoloCogeneratore.eta_el
-            istanzaGeneratore.Cogeneratori(0).eta_ter = SingoloCogeneratore.eta_ter
-            istanzaGeneratore.Cogeneratori(0).Fi_aux = SingoloCogeneratore.Fi_aux
+            istanzaGeneratore.Cogeneratori(idxNuovo).eta_el = SingoloCogeneratore.eta_el
+            istanzaGeneratore.Cogeneratori(idxNuovo).eta_ter = SingoloCogeneratore.eta_ter
+            istanzaGeneratore.Cogeneratori(idxNuovo).Fi_aux = SingoloCogeneratore.Fi_aux
 
         End With
 
