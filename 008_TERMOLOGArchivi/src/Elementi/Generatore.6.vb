@@ -266,7 +266,7 @@ Namespace Elementi
 								' Format rounds before assignment. For example, an efficiency of
 								' 91.2 is stored as 0.912.
 								istanzaGeneratore.Fi_gn_Pn = Format(.Dati100.Potenza1, "0.00")
-								istanzaGeneratore.Eta_gn_Pn = Format(.Dati30.Eta_1 / 100, "0.000")
+								istanzaGeneratore.Eta_gn_Pn = Format(.Dati100.Eta_1 / 100, "0.000")
 								istanzaGeneratore.Teta_gn_test_Pn = Format(.TmediaProva1, "0.0")
 								istanzaGeneratore.Fi_gn_Pint = Format(.Dati30.Potenza1, "0.00")
 								istanzaGeneratore.Eta_gn_Pint = Format(.Dati30.Eta_1 / 100, "0.00")
@@ -532,16 +532,16 @@ Namespace Elementi
 
 				End Select
 
-				' These lines run for every method after the Select. They overwrite the B2 power,
+				' These lines run for every method after the Select. Outside B2 they set the power,
 				' efficiency and test-temperature fields with test case 1 data, whatever Caso is.
-				istanzaGeneratore.Fi_gn_Pn = .Dati100.Potenza1
-				istanzaGeneratore.Eta_gn_Pn = .Dati30.Eta_1 / 100
-				istanzaGeneratore.Teta_gn_test_Pn = .TmediaProva1
+				If metodoCalcolo <> clProgetto.METODO_DI_CALCOLO.Analitico_B2 Then istanzaGeneratore.Fi_gn_Pn = .Dati100.Potenza1
+				If metodoCalcolo <> clProgetto.METODO_DI_CALCOLO.Analitico_B2 Then istanzaGeneratore.Eta_gn_Pn = .Dati100.Eta_1 / 100
+				If metodoCalcolo <> clProgetto.METODO_DI_CALCOLO.Analitico_B2 Then istanzaGeneratore.Teta_gn_test_Pn = .TmediaProva1
 				istanzaGeneratore.Fi_gn_PnW = .DatiACS.Potenza1
 				istanzaGeneratore.f_cor_Pn = 0
-				istanzaGeneratore.Fi_gn_Pint = .Dati30.Potenza1
+				If metodoCalcolo <> clProgetto.METODO_DI_CALCOLO.Analitico_B2 Then istanzaGeneratore.Fi_gn_Pint = .Dati30.Potenza1
 				istanzaGeneratore.Fi_gn_PintW = .DatiACS.PotenzaMinima1
-				istanzaGeneratore.Eta_gn_Pint = .Dati30.Eta_1 / 100
+				If metodoCalcolo <> clProgetto.METODO_DI_CALCOLO.Analitico_B2 Then istanzaGeneratore.Eta_gn_Pint = .Dati30.Eta_1 / 100
 
 				' This runs for every method, so cmbUbicazioneGeneratore is set even on the
 				' simplified path. INTERNO_ESTERNO maps to 0, the same as ESTERNO.
