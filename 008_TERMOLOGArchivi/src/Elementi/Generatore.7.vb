@@ -17,13 +17,14 @@ Partial Class Generatore
                                                 ByVal metodoCalcolo As clProgetto.METODO_DI_CALCOLO, ByVal Tmand As Single, ByVal Trit As Single,
                                                 Optional ByVal Caso As Integer = 1)
 
-        ' Any runtime error, including one thrown by RetrieveFromId, skips only the failing
-        ' statement and the rest still runs, so the target can end up partly updated with old
-        ' values kept.
-        On Error Resume Next
-
+        ' An error thrown by RetrieveFromId reaches the caller before anything is written.
+        ' Any later runtime error skips only the failing statement and the rest still runs,
+        ' so the target can end up partly updated with old values kept; the last such error
+        ' is then raised to the caller.
         Dim mygenera As New Generatore
         mygenera.RetrieveFromId(Strumenti.Programma.Nome_db(), IDGeneratore)
+
+        On Error Resume Next
         With mygenera
 
             istanzaGeneratore.NomeGeneratore = .Marca & " " & .Nome
@@ -482,6 +483,10 @@ uscita:
             istanzaGeneratore.TemperaturaMediaProva = (istanzaGeneratore.TemperaturaMandataProgetto + istanzaGeneratore.TemperaturaRitornoProgetto) / 2
 
         End With
+        Dim erroreImport As Exception = Nothing
+        If Err.Number <> 0 Then erroreImport = Err.GetException()
+        On Error GoTo 0
+        If erroreImport IsNot Nothing Then Throw erroreImport
     End Sub
 
 
