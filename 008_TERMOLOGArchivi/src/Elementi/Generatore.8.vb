@@ -182,11 +182,10 @@ Namespace Elementi
             VENTILATORE_GASOLIO
             VENTILATORE_OLIO_COMBUSTIBILE_CON
             ''' <summary>
-            ''' The explicit 3 gives this member the same value as
-            ''' VENTILATORE_OLIO_COMBUSTIBILE_CON. A stored or compared 3 therefore matches both
-            ''' names and cannot tell them apart.
+            ''' Numbered by position after VENTILATORE_OLIO_COMBUSTIBILE_CON, so this member has
+            ''' the value 4 and is distinct from it.
             ''' </summary>
-            VENTILATORE_OLIO_COMBUSTIBILE_SENZA = 3
+            VENTILATORE_OLIO_COMBUSTIBILE_SENZA
             ' used by 021 ctrGEN_Biomassa.7.vb
             a_giri_costanti = 4
             a_giri_variabili = 5
