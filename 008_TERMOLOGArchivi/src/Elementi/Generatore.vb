@@ -580,11 +580,10 @@ Namespace Elementi
 #Region "Database"
 
         Public Shared Function GetModelli(ByVal nomedb As String) As List(Of String)
-            ' Errors do not propagate to the caller, who receives whatever names were added before
-            ' the failure.
-            On Error Resume Next
+            ' Errors propagate to the caller once the connection has been closed.
             Dim modelli As New List(Of String)
             Dim conn As SqlCeConnection = clHelperDBSqlCE.getConnection(nomedb)
+            Try
             Using cmd As SqlCeCommand = conn.CreateCommand()
                 ' DISTINCT returns each model name once, even when several rows share it.
                 cmd.CommandText = "SELECT DISTINCT Modello FROM Caldaie"
@@ -594,15 +593,15 @@ Namespace Elementi
                 End While
                 reader.Close()
             End Using
+            Finally
             ' This method closes the connection but does not dispose it, unlike RetrieveFromId.
             conn.Close()
+            End Try
             Return modelli
         End Function
 
         Public Sub RetrieveFromId(ByVal _nomeDb As String, ByVal Id As Integer)
-            ' With Resume Next, database errors are not thrown to the caller, and execution
-            ' continues with the following statement.
-            On Error Resume Next
+            ' Database errors are thrown to the caller once the connection has been released.
             ' The load is skipped only when this object was already loaded from the database and
             ' the requested id equals the stored one, both nonzero. An id of 0 always triggers a
             ' fresh query.
@@ -613,6 +612,7 @@ Namespace Elementi
             ' read.
             NomeDB = _nomeDb
             Dim conn As SqlCeConnection = clHelperDBSqlCE.getConnection(NomeDB)
+            Try
             ' When the connection comes back closed, no query runs and the loaded flag and stored
             ' id stay unchanged. Only NomeDB has been updated, and every other field keeps its
             ' previous value.
@@ -620,7 +620,8 @@ Namespace Elementi
             Else
                 ' The id is passed as a parameter rather than concatenated into the SQL text.
                 Dim sql As String = "SELECT * FROM Caldaie WHERE id = @id"
-                Dim cmd As New SqlCeCommand(sql, conn)
+                p_CaricataDaDb = False
+                Using cmd As New SqlCeCommand(sql, conn)
                 cmd.Parameters.AddWithValue("@id", Id)
                 Dim reader As SqlCeDataReader = cmd.ExecuteReader()
                 ' Only the first matching row is applied. If no row matches, the fields are left
@@ -630,6 +631,7 @@ Namespace Elementi
                 End If
                 reader.Close()
                 reader = Nothing
+                End Using
                 ' The parameter Id shadows the property inside this method, so Me.Id is needed to
                 ' read the object's own id after the row has been applied.
                 oldId = Me.Id
@@ -637,8 +639,10 @@ Namespace Elementi
             End If
             ' The connection is closed and disposed on every path, including when the query was
             ' skipped.
+            Finally
             conn.Close()
             conn.Dispose()
+            End Try
         End Sub
 
 #End Region
