@@ -1183,6 +1183,8 @@ Namespace Elementi
         Public Overloads Function writeOnDB(ByVal connection As SqlCeConnection, Optional ByVal CercaConGUID As Boolean = False, Optional ByVal NonAggiornareData As Boolean = False) As Integer
             ' Returns the Id of the written row, or 0 if it could not be read back. The connection
             ' must already be open and is left open; the caller owns it.
+            pErroreScrittura = False
+            Dim inserito As Boolean
             Using command As SqlCeCommand = connection.CreateCommand()
                 Try
                     Dim _sql As New System.Text.StringBuilder
@@ -1194,6 +1196,7 @@ Namespace Elementi
                         If Me.GUID = "" Then
                             Me.GUID = System.Guid.NewGuid.ToString
                             writeOnDB_Insert(_sql)
+                            inserito = True
                         Else
                             command.CommandText = "SELECT COUNT([GUID]) FROM Materiali WHERE [Guid]=@_g"
                             command.Parameters.Add(New SqlCeParameter("@_g", SqlDbType.NVarChar)).Value = Me.GUID
@@ -1204,6 +1207,7 @@ Namespace Elementi
                             command.Parameters.Clear()
                             If count = 0 Then
                                 writeOnDB_Insert(_sql)
+                                inserito = True
                             Else
                                 writeOnDB_Update(_sql, True)
                                 ' @_c0 is the WHERE key of the UPDATE; saveDataOnRecord adds @_c1
@@ -1228,10 +1232,9 @@ Namespace Elementi
 
                     command.ExecuteNonQuery()
                     'setto il Id
-                    If Me.Id > 0 Then
-                        ' After an UPDATE, or after an INSERT of a material that already carried
-                        ' an Id, the Id in memory is returned without being read back from the
-                        ' table.
+                    If Me.Id > 0 AndAlso Not inserito Then
+                        ' After an UPDATE the Id in memory is returned without being read back
+                        ' from the table.
                         Return Me.Id
                     Else
                         'setto il Id
@@ -1255,8 +1258,9 @@ Namespace Elementi
 
                 Catch ex As Exception
                     ' On any error the exception is logged and the function returns its default
-                    ' value 0. The nomeDB overload treats that as a row needing an Id.
+                    ' value 0. The nomeDB overload then reports the save as not completed.
                     LogWriter.Log.WriteException(ex)
+                    pErroreScrittura = True
                 Finally
 
                 End Try
@@ -1264,6 +1268,9 @@ Namespace Elementi
 
 
         End Function
+
+        <NonSerialized()>
+        Private pErroreScrittura As Boolean
 
         Private Sub writeOnDB_Update(ByVal qry As Text.StringBuilder, ByVal CercaConGUID As Boolean)
 
@@ -1582,6 +1589,7 @@ Namespace Elementi
                     ' The inner overload does the INSERT or UPDATE. A return of 0 means the row's
                     ' Id could not be obtained.
                     _return = writeOnDB(connection, CercaConGUID, nonmodificaredata)
+                    If pErroreScrittura Then Return False
 
                     If _return = 0 Then
                         Dim _maxid As Integer
