@@ -92,11 +92,12 @@ Public Class MaterialePerStampa
                     ' GetTempFileName creates an empty, uniquely named file. The swatch is written
                     ' into it as JPEG even though the extension is .tmp.
                     Dim nomeBmp As String = My.Computer.FileSystem.GetTempFileName()
-                    DisegnaRiempimento(nomeBmp)
+                    DisegnaRiempimento(nomeBmp).Dispose()
                     ' Moving the caret to the field start places the picture where the field
                     ' stands.
                     txText.Selection.Start = af.Start
                     Strumenti.GestoreTxtControl.InserisciImmagine(txText, nomeBmp, False, 0, 0)
+                    IO.File.Delete(nomeBmp)
                 Case "ImmagineMateriale".ToUpper
                     Dim nomeimmagine As String = Me.Immagine
                     Dim esisteFile As Boolean = False
@@ -224,28 +225,28 @@ Public Class MaterialePerStampa
         Else
             Select Case Me.TipoFill
                 Case 0
-                    G.FillRectangle(New System.Drawing.SolidBrush(CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.SolidBrush(CFill), Rett)
                 Case 1
                 ' Type 1 draws nothing, so the swatch stays white inside its black border.
                 Case 2
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Horizontal, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Horizontal, CLine, CFill), Rett)
                 Case 3
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Vertical, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Vertical, CLine, CFill), Rett)
                 Case 4
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.WideDownwardDiagonal, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.WideDownwardDiagonal, CLine, CFill), Rett)
                 Case 5
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.WideUpwardDiagonal, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.WideUpwardDiagonal, CLine, CFill), Rett)
                 Case 6
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.SmallGrid, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.SmallGrid, CLine, CFill), Rett)
                 Case 7
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Cross, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Cross, CLine, CFill), Rett)
                 Case 9
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Percent30, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Percent30, CLine, CFill), Rett)
                 Case 10
                     ' Type 10 draws the same horizontal hatch as type 2.
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Horizontal, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Horizontal, CLine, CFill), Rett)
                 Case 11
-                    G.FillRectangle(New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, CLine, CFill), Rett)
+                    RiempiRettangolo(G, New System.Drawing.Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, CLine, CFill), Rett)
             End Select
         End If
 
@@ -254,10 +255,19 @@ Public Class MaterialePerStampa
         If NomeBmp <> "" Then
             B.Save(NomeBmp, System.Drawing.Imaging.ImageFormat.Jpeg)
         End If
+        G.Dispose()
 
         Return B
 
     End Function
+
+    Private Shared Sub RiempiRettangolo(ByVal G As System.Drawing.Graphics, ByVal Pennello As System.Drawing.Brush, ByVal Rett As System.Drawing.Rectangle)
+        Try
+            G.FillRectangle(Pennello, Rett)
+        Finally
+            Pennello.Dispose()
+        End Try
+    End Sub
 #Region "Procedure Riempimento"
 
     ''' <summary>
@@ -488,12 +498,14 @@ Public Class MaterialePerStampa
                     ' is one full hexagon height.
                     ox = passox + r
                     oy = oy + r * Cos(30 * w) * 2
-                    ' Exit Sub ends the whole fill, not just this loop. This is enough here
-                    ' because nothing follows the Select.
+                    ' Exit Sub ends the whole fill, not just this loop. The pen is released
+                    ' first, since Exit Sub skips what follows the Select.
                     If ox > passox + l Then
+                        di.Dispose()
                         Exit Sub
                     End If
                     If oy > passoy + h Then
+                        di.Dispose()
                         Exit Sub
                     End If
                 Next
@@ -775,6 +787,7 @@ Public Class MaterialePerStampa
                 If l > h Then
                     cx = ox : cy = oy + h / 2
                     r = 1
+                    q = 30
                 Else
                     cx = ox + l / 2 : cy = oy
                     r = l * 0.7
@@ -894,6 +907,7 @@ Public Class MaterialePerStampa
                         'fine 20130416
                         cx = cx + r
                         If cx > ox + l - r Then
+                            di.Dispose()
                             Exit Sub
                         End If
 
@@ -915,6 +929,7 @@ Public Class MaterialePerStampa
                         ' In the vertical layout the zigzag runs downward in steps of l / 8 and
                         ' stops half a step before the bottom.
                         If cy > oy + h - r / 2 Then
+                            di.Dispose()
                             Exit Sub
                         End If
 
@@ -953,8 +968,10 @@ Public Class MaterialePerStampa
 
             Case Else
                 ' An unknown type draws nothing, leaving the swatch white.
+                di.Dispose()
                 Return
         End Select
+        di.Dispose()
     End Sub
 #End Region
 
