@@ -180,7 +180,7 @@ Namespace Elementi
                     ' Str always uses a period as decimal separator whatever the culture and
                     ' prefixes positive numbers with a space, hence the Trim.
                     ToXML_Cened20_Argomento(f20, "r_i", Str(Me.Materiali.Item(i).R).Trim)
-                    ToXML_Cened20_Argomento(f20, "rho_i", Str(1.2))
+                    ToXML_Cened20_Argomento(f20, "rho_i", Str(1.2).Trim)
                 Else
                     Dim SP As Single
                     SP = Me.Materiali.Item(i).Spessore
@@ -243,11 +243,11 @@ Namespace Elementi
 
         ''' <summary>
         ''' Numbers and booleans passed by callers reach here by implicit conversion to String; the
-        ''' value is inserted as it is between the quotes.
+        ''' value is inserted between the quotes with XML special characters escaped.
         ''' </summary>
         Private Sub ToXML_Cened20_Argomento(ByRef sb As System.Text.StringBuilder, ByVal nome As String, ByVal valore As String)
             On Error Resume Next
-            sb.AppendLine("<s:argomento nome=" + Chr(34) + nome + Chr(34) + " " + "valore=" + Chr(34) + valore + Chr(34) + "/>")
+            sb.AppendLine("<s:argomento nome=" + Chr(34) + nome + Chr(34) + " " + "valore=" + Chr(34) + System.Security.SecurityElement.Escape(valore) + Chr(34) + "/>")
         End Sub
 
         ''' <summary>

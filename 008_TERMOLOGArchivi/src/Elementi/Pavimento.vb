@@ -1946,11 +1946,12 @@ Namespace Elementi
         End Sub
 
         ''' <summary>
-        ''' Name and value are placed into the attribute exactly as given.
+        ''' The name is placed into the attribute as given, the value with XML special characters
+        ''' escaped.
         ''' </summary>
         Private Sub ToXML_Cened20_Argomento(ByRef sb As System.Text.StringBuilder, nomeArgomento As String, valore As String)
             On Error Resume Next
-            sb.AppendLine("<s:argomento nome=""" & nomeArgomento & """ valore=""" & valore & """/>")
+            sb.AppendLine("<s:argomento nome=""" & nomeArgomento & """ valore=""" & System.Security.SecurityElement.Escape(valore) & """/>")
         End Sub
 
         ''' <summary>
