@@ -281,7 +281,7 @@ Partial Public Class Opaca
 
                 ' A positive Id is returned as it stands. After an insert, or a GUID-matched save
                 ' of an element with Id 0, the number is read back by GUID instead.
-                If Me.Id > 0 Then
+                If Me.Id > 0 AndAlso Not sql.ToString.StartsWith("INSERT", StringComparison.Ordinal) Then
                     writeOnDB = Me.Id
                 Else
                     ' If several rows share the GUID, ExecuteScalar takes the first, which is the
