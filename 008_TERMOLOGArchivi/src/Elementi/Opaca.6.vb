@@ -349,7 +349,7 @@ Namespace Elementi
                     If cmd.ExecuteScalar > 0 Then
                         cmd.CommandText = "SELECT * FROM Struttura_Sfasamento WHERE Idstruttura=" & Math.Abs(Id)
                         rss = cmd.ExecuteReader
-                        While rss.Read
+                        While rss IsNot Nothing AndAlso rss.Read
                             ' Each row fills the hour slot given by "ora"; an hour outside the
                             ' array bounds raises an error, so that row is skipped.
                             p_Sfasamento_TEsterna(rss("ora")) = rss("Testerna")
@@ -370,7 +370,7 @@ Namespace Elementi
                         Dim rsm As SqlCeDataReader = cmd.ExecuteReader
                         ' The layer list is replaced, not appended to, on every load.
                         p_Materiali = New Generic.List(Of Materiale)
-                        While rsm.Read
+                        While rsm IsNot Nothing AndAlso rsm.Read
                             Dim m As New Materiale(rsm("idmateriale"), rsm("spessore"))
 
                             ' First loads the material's own properties from the material archive;
