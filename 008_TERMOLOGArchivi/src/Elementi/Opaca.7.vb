@@ -52,7 +52,7 @@ Namespace Elementi
                     ' Remembering the loaded id lets RetrieveFromId skip a second read of the same
                     ' row.
                     poldId = Id
-                    pCaricataDaDb = True
+                    pCaricataDaDb = (Err.Number = 0)
                 Else
                     ' No matching row resets Id to 0, which Riempi_grigliaRiepilogoStruttura
                     ' treats as nothing to show.
@@ -79,7 +79,7 @@ Namespace Elementi
                 If rdr.Read = True Then
                     RecuperaDatiOpaca(connection, rdr)
                     poldId = Id
-                    pCaricataDaDb = True
+                    pCaricataDaDb = (Err.Number = 0)
                 Else
                     Id = 0
                 End If
@@ -124,8 +124,12 @@ Namespace Elementi
                         DatiAcustici.RetrieveFromDB(connection, BaseAcustica.ETIPO.OPACA, _Id)
                     End If
 
-                    poldId = Id
-                    pCaricataDaDb = True
+                    If Err.Number = 0 Then
+                        poldId = Id
+                        pCaricataDaDb = True
+                    Else
+                        pCaricataDaDb = False
+                    End If
                 Else
                     Id = 0
                 End If
