@@ -75,6 +75,7 @@ Namespace Elementi
                 ' If the structure has no row of its own, the row named by Condizioni is used
                 ' instead; the second query reuses the same command with a parameter.
                 If Not rs.Read Then
+                    rs.Close()
                     cmd.CommandText = "SELECT * FROM frsi WHERE nome=@nome"
                     cmd.Parameters.AddWithValue("@nome", Condizioni)
                     rs = cmd.ExecuteReader
