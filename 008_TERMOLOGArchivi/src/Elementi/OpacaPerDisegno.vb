@@ -77,8 +77,10 @@ Namespace Elementi
             opac.Disegna(g, Rectangle.FromLTRB(0, 0, w, h), 3 / 5, False, False)
             opac.Colore = Color.FromArgb(&H20, &H20, &H20)
             opac.OverRideColor = False
-            bmp.Save(nomeFile_Anteprima)
-            Return True
+            bmp.Save(nomeFile_Anteprima, ImageFormat.Bmp)
+            g.Dispose()
+            bmp.Dispose()
+            Return Err.Number = 0
         End Function
 
         Public Enum E_TIPO_ANTEPRIMA
