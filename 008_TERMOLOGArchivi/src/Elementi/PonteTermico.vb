@@ -21,6 +21,7 @@ Public Class PonteTermico
 	''' </summary>
 	Dim p_CaricataDaDb As Boolean
 	Dim oldId As Integer
+	Private p_ErroreScrittura As Boolean
 
 	''' <summary>
 	''' True when NomeDB equals Programma.Nome_db, or when forced by RecuperaDatiPonteTermico. It
@@ -883,6 +884,7 @@ Public Class PonteTermico
         ' Inserts when there is no key (empty GUID in GUID mode, Id 0 otherwise) and updates when
         ' there is one. It returns the row id. The connection must be open and stays open. On any
         ' exception the error is logged and the function returns 0.
+        p_ErroreScrittura = False
         Using cmd As SqlServerCe.SqlCeCommand = connection.CreateCommand
             Try
                 Dim qry As New System.Text.StringBuilder
@@ -940,6 +942,7 @@ Public Class PonteTermico
                     If rs.Read Then
                         Id = rs(0)
                     End If
+                    rs.Close()
                 End If
 
                 ' With no positive Id, @@IDENTITY on this same connection gives the id of the
@@ -958,6 +961,7 @@ Public Class PonteTermico
 
             Catch excp As Exception
                 LogWriter.Log.WriteException(excp)
+                p_ErroreScrittura = True
             End Try
         End Using
     End Function
@@ -976,6 +980,7 @@ Public Class PonteTermico
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c8", SqlDbType.NVarChar)).Value = ControlliStringhe.controlloStringaDaRegistrare(pSimbolo, False)
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c9", SqlDbType.Bit)).Value = Preferito
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c10", SqlDbType.NVarChar)).Value = ControlliStringhe.controlloStringaDaRegistrare(Immagine, False)
+        If aggiornadata Then dataModifica = Now
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c11", SqlDbType.DateTime)).Value = dataModifica
 
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c12", SqlDbType.NVarChar)).Value = ControlliStringhe.controlloStringaDaRegistrare(Note, False)
@@ -1076,9 +1081,10 @@ Public Class PonteTermico
             Dim success As Boolean = True
             Dim cmd As SqlServerCe.SqlCeCommand = connection.CreateCommand
 			Try
-				' The inner writeOnDB logs its own errors and returns 0. A failed insert therefore
-				' also falls into the MAX(id)+1 branch below.
+				' The inner writeOnDB logs its own errors and returns 0. A failed write makes this
+				' function return False.
 				Dim nuovoID As Integer = writeOnDB(connection, CercaConGUID, nonmodificaredata)
+				If p_ErroreScrittura Then Return False
 				' @guid is bound for the UPDATE statements below. When the inner writeOnDB ran in
 				' GUID mode with an empty GUID, it has already created one.
 				cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@guid", SqlDbType.NVarChar)).Value = GUID
@@ -1088,12 +1094,12 @@ Public Class PonteTermico
 				' raises, and the Catch makes the function return False.
 				If nuovoID = 0 Then
 					cmd.CommandText = "SELECT MAX(id) as MassimoID FROM PontiTermici"
-					Dim rs = cmd.ExecuteReader
-					If rs.Read Then
-						nuovoID = CInt(rs(0))
-						nuovoID += 1
-					End If
-					rs.Close()
+					Using rs = cmd.ExecuteReader
+						If rs.Read Then
+							nuovoID = CInt(rs(0))
+							nuovoID += 1
+						End If
+					End Using
 
 					If nuovoID > 0 Then
 						cmd.CommandText = String.Format("UPDATE PontiTermici SET [id]={0} WHERE [GUID]=@guid", nuovoID.ToString)
@@ -1128,6 +1134,7 @@ Public Class PonteTermico
                 LogWriter.Log.WriteException(excp)
                 success = False
             Finally
+                cmd.Dispose()
                 If dacloseconnectionalafine Then
                     connection.Close()
                 End If
