@@ -1614,7 +1614,7 @@ Public Class PonteTermicoLombardo
         End Select
         Valida_ASP2 = bValidaUstar And bValidaLpar
         If Not bValidaUstar Then Errore = "U* fuori dai limiti " & sErrUstar
-        If Not bValidaLpar Then Errore = "Lpar fuori dai limiti " & sErrLpar
+        If Not bValidaLpar Then Errore = Errore & vbCrLf & "Lpar fuori dai limiti " & sErrLpar
         If Not bValida_lambdaeqv Then Errore = Errore & vbCrLf & "λeqv fuori dai limiti " & sErrlambdaeqv
         If Errore.StartsWith(vbCrLf) Then Errore = Errore.Substring(2)
     End Function
@@ -1700,6 +1700,7 @@ Public Class PonteTermicoLombardo
             Case E_TIPO_PONTE.COP_004
                 bValidaLpar = (0.25 <= lpar And lpar <= 0.45)
                 bValida_lambdaeqv = (lambdaeqv >= 0.23 And lambdaeqv <= 0.81)
+                sErrLpar = "(0.25 <= lpar And lpar <= 0.45)"
                 sErrlambdaeqv = "(lambdaeqv >= 0.23 And lambdaeqv <= 0.81)"
             Case E_TIPO_PONTE.COP_005
                 bValidaUstar = (5.3 <= Ustar And Ustar <= 12.1)
@@ -1774,7 +1775,7 @@ Public Class PonteTermicoLombardo
         End Select
         Valida_COP = bValidaUstar And bValidaLpar
         If Not bValidaUstar Then Errore = "U* fuori dai limiti " & sErrUstar
-        If Not bValidaLpar Then Errore = "lparave fuori dai limiti " & sErrLpar
+        If Not bValidaLpar Then Errore = Errore & vbCrLf & "lparave fuori dai limiti " & sErrLpar
         If Not bValida_lambdaeqv Then Errore = Errore & vbCrLf & "λeqv fuori dai limiti " & sErrlambdaeqv
         If Errore.StartsWith(vbCrLf) Then Errore = Errore.Substring(2)
     End Function
@@ -1996,9 +1997,9 @@ Public Class PonteTermicoLombardo
                 sErrUpar = "(0.17 <= Upar <= 0.58)"
                 sErrlambdaeqv = "(lambdaEq >= 0.23 And lambdaEq <= 0.81)"
             Case E_TIPO_PONTE.SER_008
-                bValida_Upar = (0.23 <= Upar And Upar <= 0.81)
+                bValida_Upar = (0.17 <= Upar And Upar <= 0.58)
                 bValida_lambdaeqv = (lambdaEq >= 0.23 And lambdaEq <= 0.81)
-                sErrUpar = "(0.23 <= Upar <= 0.81)"
+                sErrUpar = "(0.17 <= Upar <= 0.58)"
                 sErrlambdaeqv = "(lambdaEq >= 0.23 And lambdaEq <= 0.81)"
             Case E_TIPO_PONTE.SER_009
                 bValida_Upar = (0.17 <= Upar And Upar <= 0.58)
