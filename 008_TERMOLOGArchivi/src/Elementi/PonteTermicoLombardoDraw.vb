@@ -490,7 +490,7 @@ Public Class PonteTermicoLombardoDraw
             Dim poligono As DxfPolyline2D = Disegna_L3(x, y, LPar, lisopil)
             tavola.Entities.Add(poligono)
 
-            hatch = Disegna_CreaHatchIsolante(Liso, 0)
+            hatch = Disegna_CreaHatchIsolante(lisopil, 0)
             hatch.Layer = tavola.Layers(2)
             bp = Disegna_BoundaryHatchL(poligono, 0, 3)
 
@@ -501,7 +501,7 @@ Public Class PonteTermicoLombardoDraw
             hatch = Nothing
             bp = Nothing
 
-            hatch = Disegna_CreaHatchIsolante(Liso, 90)
+            hatch = Disegna_CreaHatchIsolante(lisopil, 90)
             hatch.Layer = tavola.Layers(2)
 
             bp = Disegna_BoundaryHatchL(poligono, 3, 5)
@@ -694,7 +694,7 @@ Public Class PonteTermicoLombardoDraw
                 Dim Dim_Ris_cop_iso As DxfPolyline2D = Disegna_L5(x, y, LPar, Lfin, lisoTr)
                 tavola.Entities.Add(Dim_Ris_cop_iso)
 
-                hatch = Disegna_CreaHatchIsolante(Liso, 0)
+                hatch = Disegna_CreaHatchIsolante(lisoTr, 0)
                 hatch.Layer = tavola.Layers(2)
 
                 bp = Disegna_BoundaryHatchL(Dim_Ris_cop_iso, 0, 3)
@@ -705,7 +705,7 @@ Public Class PonteTermicoLombardoDraw
                 hatch = Nothing
                 bp = Nothing
 
-                hatch = Disegna_CreaHatchIsolante(Liso, 90)
+                hatch = Disegna_CreaHatchIsolante(lisoTr, 90)
                 hatch.Layer = tavola.Layers(2)
 
                 bp = Disegna_BoundaryHatchL(Dim_Ris_cop_iso, 3, 5)
@@ -1001,6 +1001,8 @@ Public Class PonteTermicoLombardoDraw
             dim_generica_aligned = Nothing
         End If
 
+        tavola.Entities.Add(Disegna_Testo("Esterno", x - DeltaS, y + DeltaS, Lfin / 15, tavola.TextStyles(0), tavola.Layers(3)))
+        tavola.Entities.Add(Disegna_Testo("Interno", x + Lfin, y - (Lingresso + Inizio), Lfin / 15, tavola.TextStyles(0), tavola.Layers(3)))
 
         DxfWriter.Write(nomeFileDXF, tavola, False)
     End Sub
@@ -1215,6 +1217,7 @@ Public Class PonteTermicoLombardoDraw
         stile2.ArrowsTextFit = ArrowsTextFitType.Both
         dim_generica_aligned = Disegna_Quota_Aligned(x, y, x + LPar, y, x + LPar / 2, y + DeltaS, stile2)
         dim_generica_aligned.Layer = tavola.Layers(1)
+        If LayerQuoteVisibile = True Then tavola.Entities.Add(dim_generica_aligned)
         dim_generica_aligned = Nothing
 
         If Liso > 0 Then
@@ -1461,6 +1464,7 @@ Public Class PonteTermicoLombardoDraw
 
         dim_generica_aligned = Disegna_Quota_Lineare(x + Lfin + IngLoc + LPar / 2, y - LPar / 2 + Ltel / 2, x + Lfin + IngLoc + LPar / 2, y - LPar / 2 - Ltel / 2, x + Lfin + IngLoc + LPar / 2, y + LPar / 2, stile)
         dim_generica_aligned.Layer = tavola.Layers(1)
+        If LayerQuoteVisibile = True Then tavola.Entities.Add(dim_generica_aligned)
         dim_generica_aligned = Nothing
 
         ' SER_006, SER_012 and SER_018 draw no insulation.
@@ -1493,7 +1497,7 @@ Public Class PonteTermicoLombardoDraw
                 Case PonteTermicoLombardo.E_TIPO_PONTE.SER_015
                     ' For SER_015 the L hangs LPar - Ltel down from the top-right corner, to the
                     ' top of a frame flush with the bottom face.
-                    Disegna_L7(tavola, x + Lfin, y, Lfin, LPar - Ltel, Liso)
+                    tavola.Entities.Add(Disegna_L7(tavola, x + Lfin, y, Lfin, LPar - Ltel, Liso))
             End Select
 
 
@@ -1968,7 +1972,7 @@ Public Class PonteTermicoLombardoDraw
             Dim poligono As DxfPolyline2D = Disegna_L4(x + LPar, y - LPar, LPar, lisopil)
             tavola.Entities.Add(poligono)
 
-            hatch = Disegna_CreaHatchIsolante(Liso, 0)
+            hatch = Disegna_CreaHatchIsolante(lisopil, 0)
             hatch.Layer = tavola.Layers(2)
 
             bp = Disegna_BoundaryHatchL(poligono, 0, 3)
@@ -1980,7 +1984,7 @@ Public Class PonteTermicoLombardoDraw
             hatch = Nothing
             bp = Nothing
 
-            hatch = Disegna_CreaHatchIsolante(Liso, 90)
+            hatch = Disegna_CreaHatchIsolante(lisopil, 90)
             hatch.Layer = tavola.Layers(2)
 
             bp = Disegna_BoundaryHatchL(poligono, 3, 5)
@@ -2008,7 +2012,7 @@ Public Class PonteTermicoLombardoDraw
     End Sub
 
     ''' <summary>
-    ''' Adds the layers Quote, Strutture, Retini and Testi plus one text style. Callers address
+    ''' Adds the layers Quote, Retini, Testi and Strutture plus one text style. Callers address
     ''' layers by index: 1 for dimensions, 2 for hatches and 3 for labels. Labels use TextStyles(0).
     ''' The Add order here therefore fixes which layer each kind of entity ends up on.
     ''' </summary>
@@ -2016,9 +2020,9 @@ Public Class PonteTermicoLombardoDraw
         On Error Resume Next
 
         tavola.Layers.Add(New DxfLayer("Quote"))
-        tavola.Layers.Add(New DxfLayer("Strutture"))
         tavola.Layers.Add(New DxfLayer("Retini"))
         tavola.Layers.Add(New DxfLayer("Testi"))
+        tavola.Layers.Add(New DxfLayer("Strutture"))
         tavola.Layers(0).Color = Colors.Black
         tavola.Layers(1).Color = Colors.Black
         ' The dimension layer's Enabled state is copied from LayerQuoteVisibile at this moment, so
@@ -2483,7 +2487,7 @@ Public Class PonteTermicoLombardoDraw
 
 
     ''' <summary>
-    ''' Honeycomb made of three line families at 60°, -60° and 0°. Each has a dash of h/4 followed
+    ''' Honeycomb made of three line families at 60°, -60° and 0°, all turned by deltaAngle. Each has a dash of h/4 followed
     ''' by a gap twice as long. The factor 0.8660254 is sin 60°, so each offset rises by the height
     ''' of a 60° dash. With h = 12, dashes are 3 and gaps 6.
     ''' </summary>
@@ -2496,27 +2500,31 @@ Public Class PonteTermicoLombardoDraw
         deltaAngle = Math.PI * deltaAngle / 180
 
 
-        ln.Angle = Math.PI / 3
-        ln.Offset = New Vector2D(h / 2 + h, h * 0.8660254)  'start from here
+        ln.Angle = Math.PI / 3 + deltaAngle
+        ln.Offset = Ruota(New Vector2D(h / 2 + h, h * 0.8660254), deltaAngle)  'start from here
         ln.DashLengths.Add(h)
         ln.DashLengths.Add(-2 * h)
         pattern.Lines.Add(ln)
 
         ln = New DxfPattern.Line
-        ln.Angle = -Math.PI / 3
-        ln.Offset = New Vector2D(h / 2 + h, -h * 0.8660254)
+        ln.Angle = -Math.PI / 3 + deltaAngle
+        ln.Offset = Ruota(New Vector2D(h / 2 + h, -h * 0.8660254), deltaAngle)
         ln.DashLengths.Add(h)
         ln.DashLengths.Add(-2 * h)
         pattern.Lines.Add(ln)
         ln = New DxfPattern.Line
-        ln.Angle = 0
-        ln.Offset = New Vector2D(h / 2 + h, h * 0.8660254)
+        ln.Angle = deltaAngle
+        ln.Offset = Ruota(New Vector2D(h / 2 + h, h * 0.8660254), deltaAngle)
         ln.DashLengths.Add(-2 * h)
         ln.DashLengths.Add(h)
         pattern.Lines.Add(ln)
 
         hatch.Pattern = pattern
         Return hatch
+    End Function
+
+    Private Shared Function Ruota(v As Vector2D, a As Double) As Vector2D
+        Return New Vector2D(v.X * Math.Cos(a) - v.Y * Math.Sin(a), v.X * Math.Sin(a) + v.Y * Math.Cos(a))
     End Function
     Public Shared Function Disegna_CreaHatchIsolanteOnda(ByVal h As Double, ByVal deltaAngle As Single) As DxfHatch
         Dim hatch As DxfHatch = New DxfHatch
