@@ -126,9 +126,9 @@ Partial Public Class PonteTermicoSvizzero
             InterpolatedUG(index) = riga_1(index) + ((U_y - y_) * (riga_2(index) - riga_1(index))) / passo
         Next
         If U_x < Ux(0) Then
-            u_g = InterpolatedUG(0) + (U_y - InterpolatedUG(0)) / (Ux(1) - Ux(0))
+            u_g = InterpolatedUG(0) + ((U_x - Ux(0)) * (InterpolatedUG(1) - InterpolatedUG(0))) / (Ux(1) - Ux(0))
         ElseIf U_x > Ux(Ux.Length - 1) Then
-            u_g = InterpolatedUG(InterpolatedUG.Length - 2) + (U_y - InterpolatedUG(InterpolatedUG.Length - 2)) / (Ux(InterpolatedUG.Length - 1) - Ux(InterpolatedUG.Length - 2))
+            u_g = InterpolatedUG(InterpolatedUG.Length - 1) + ((U_x - Ux(InterpolatedUG.Length - 1)) * (InterpolatedUG(InterpolatedUG.Length - 1) - InterpolatedUG(InterpolatedUG.Length - 2))) / (Ux(InterpolatedUG.Length - 1) - Ux(InterpolatedUG.Length - 2))
         Else
             ' When U_x equals an inner node such as 12, two intervals match and the later one is
             ' kept. Both give the same node value.
@@ -315,7 +315,7 @@ Partial Public Class PonteTermicoSvizzero
         ' VB Case blocks do not fall through, so _6_1_U2 and _6_1_U4 get an empty list and an
         ' empty pCondStd. Each correction entry is a parameter, its non-standard value and the
         ' amount added, for example -0.04 for a 5 mm column wall.
-        Select Case Me.TipoPonte
+        Select Case ponte
             Case E_TIPO_PONTE_SUISSE._6_1_U1
                 pCondStd &= "spessore parete pilastro: 8 mm" & vbCrLf
                 pCondStd &= "capitello: no" & vbCrLf
