@@ -287,7 +287,10 @@ Partial Public Class PonteTermicoSvizzero
                 out.Add(New MaggiorazionePonteTermicoSvizzero("mensola", "150 cm", 0.02))
                 out.Add(New MaggiorazionePonteTermicoSvizzero("spessore isolamento porzione sporgente", "4 cm", 0.06))
                 out.Add(New MaggiorazionePonteTermicoSvizzero("spessore isolamento porzione sporgente", "12 cm", -0.04))
-                pCondStd &= "spessore isolamento collegamento sbalzo: 8 cm" & vbCrLf
+                pCondStd &= "muro: mattone" & vbCrLf
+                pCondStd &= "spessore soletta: 18-22 cm" & vbCrLf
+                pCondStd &= "mensola: 100 cm" & vbCrLf
+                pCondStd &= "spessore isolamento porzione sporgente: 8 cm" & vbCrLf
             Case E_TIPO_PONTE_SUISSE._1_2_A5
                 out.Add(New MaggiorazionePonteTermicoSvizzero("spessore isolamento collegamento sbalzo", "6 cm", 0.02))
                 pCondStd &= "spessore isolamento collegamento sbalzo: 8 cm" & vbCrLf
