@@ -390,12 +390,12 @@ Partial Public Class PonteTermicoSvizzero
                 pCondStd += "spessore isolamento massetto: 8 cm" & vbCrLf
                 pCondStd += "riscaldamento a pavimento: no" & vbCrLf
                 mgg.Add(New MaggiorazionePonteTermicoSvizzero("spessore isolamento massetto", "4 cm", +0.04))
-                mgg.Add(New MaggiorazionePonteTermicoSvizzero("riscaldamento a pavimento", "no", +0.05))
+                mgg.Add(New MaggiorazionePonteTermicoSvizzero("riscaldamento a pavimento", "si", +0.05))
             Case E_TIPO_PONTE_SUISSE._2_2_U2
                 pCondStd += "spessore isolamento massetto: 8 cm" & vbCrLf
                 pCondStd += "riscaldamento a pavimento: no" & vbCrLf
                 mgg.Add(New MaggiorazionePonteTermicoSvizzero("spessore isolamento massetto", "4 cm", +0.12))
-                mgg.Add(New MaggiorazionePonteTermicoSvizzero("riscaldamento a pavimento", "no", +0.06))
+                mgg.Add(New MaggiorazionePonteTermicoSvizzero("riscaldamento a pavimento", "si", +0.06))
 
         End Select
         Return mgg
