@@ -125,7 +125,7 @@ Namespace Elementi
                     Maggiorazioni.Add(New MaggiorazionePonteTermicoSvizzero("riscaldamento a pavimento", "si", 0.04))
 
                 Case E_TIPO_PONTE_SUISSE._3_4_A7
-                    pCondStd &= "isolamento sotto soletta: no" & vbCrLf
+                    pCondStd &= "isolamento: isolamento sotto basamento" & vbCrLf
                     pCondStd &= "isolamento piede muro: no" & vbCrLf
                     pCondStd &= "muro facciata: mattoni" & vbCrLf
                     pCondStd &= "isolamento sotto soletta: no" & vbCrLf
