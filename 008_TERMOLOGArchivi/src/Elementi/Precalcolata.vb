@@ -587,7 +587,7 @@ Namespace Elementi
 			On Error Resume Next
 			Dim internalConnection = (connection Is Nothing)
 			If (internalConnection) Then
-				connection = clHelperDBSqlCE.getConnection(p_NomeDB)
+				connection = clHelperDBSqlCE.getConnection(_pathDb)
 			End If
 
 			Me.NomeDB = connection.DataSource
@@ -1676,7 +1676,7 @@ Namespace Elementi
 				End If
 
 				If reader.Name = "Yie" Then
-					Me.Yie = CDbl(reader.ReadElementString("Yie"))
+					Me.Yie = Val(reader.ReadElementString("Yie"))
 				End If
 
 				If reader.Name = "Uprima" Then
@@ -1698,7 +1698,7 @@ Namespace Elementi
 
 				For i As Integer = 0 To pU_mensile.Length - 1
 					If reader.Name = "U" & CStr(i + 1) Then
-						pU_mensile(i) = CDbl(reader.ReadElementString("U" & CStr(i + 1)))
+						pU_mensile(i) = Val(reader.ReadElementString("U" & CStr(i + 1)))
 					End If
 				Next
 				If reader.Name = "Uunica" Then
