@@ -210,6 +210,7 @@ Namespace Elementi
 
       doc.Save(_NomeFileFinale)
       doc.Close()
+      If _im IsNot Nothing Then _im.Dispose()
 
     End Sub
   End Class
