@@ -41,7 +41,7 @@ Namespace Elementi
                 Return True
             Catch ex As Exception
                 Log.WriteException(ex)
-                Return True
+                Return False
             End Try
         End Function
 
@@ -49,7 +49,7 @@ Namespace Elementi
         ''' The database file must exist or the method returns False without writing.
         ''' </summary>
         Public Function WriteOnDB(nomeDB As String) As Boolean
-            On Error Resume Next
+            Try
 
             If Not IO.File.Exists(nomeDB) Then Return False
 
@@ -77,6 +77,10 @@ Namespace Elementi
             End Using
 
             Return True
+            Catch ex As Exception
+                Log.WriteException(ex)
+                Return False
+            End Try
         End Function
     End Class
 End Namespace
