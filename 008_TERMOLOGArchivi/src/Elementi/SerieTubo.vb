@@ -30,7 +30,7 @@ Namespace Elementi
                 Return True
             Catch ex As Exception
                 Log.WriteException(ex)
-                Return True
+                Return False
             End Try
         End Function
 
@@ -47,6 +47,10 @@ Namespace Elementi
                 ID = DATubi.InsertNewSerie(nomeDB, Descrizione)
             Else
                 DATubi.UpdateSerie(nomeDB, ID, Descrizione)
+            End If
+            If Err.Number <> 0 Then
+                Log.WriteException(Err.GetException())
+                Return False
             End If
             Return True
         End Function
