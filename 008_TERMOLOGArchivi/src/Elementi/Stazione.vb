@@ -210,7 +210,7 @@ Public Class Stazione
             Return True
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
-            Return True
+            Return False
         Finally
             If cnnInt Then
                 clHelperDBSqlCE.ChiudiDB(cnn)
