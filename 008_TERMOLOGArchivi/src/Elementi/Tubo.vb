@@ -69,12 +69,12 @@ Namespace Elementi
                 Return True
             Catch ex As Exception
                 Log.WriteException(ex)
-                Return True
+                Return False
             End Try
         End Function
 
         Public Function WriteOnDB(nomeDB As String) As Boolean
-            On Error Resume Next
+            On Error GoTo ErroreScrittura
 
             ' The database file must exist or the method returns False without writing.
             If Not IO.File.Exists(nomeDB) Then Return False
@@ -106,6 +106,9 @@ Namespace Elementi
             End Using
 
             Return True
+ErroreScrittura:
+            Log.WriteException(Err.GetException())
+            Return False
         End Function
 
     End Class
