@@ -370,7 +370,7 @@ Public Class ValvolaSicurezza
                 .Item("@Bloccato").Value = Bloccato
                 .Item("@Programma").Value = Strumenti.Programma.ProgressivoProgramma
                 .Item("@Preferito").Value = Preferito
-                .Item("@Note").Value = Nothing
+                .Item("@Note").Value = IIf(String.IsNullOrEmpty(Note), Nothing, Note)
                 .Item("@Immagine").Value = Immagine
 
                 ' A new record gets a fresh GUID and the current user's RicavatoDa, and Id is
