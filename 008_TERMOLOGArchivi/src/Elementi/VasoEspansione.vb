@@ -310,7 +310,7 @@ Public Class VasoEspansione
             ' nothing throws here.
             Me.IDProduttore = CInt(IIf(row.IsNull("IDProduttore"), -1, row.Item("IDProduttore")))
             Me.Codice = CStr(IIf(row.IsNull("Codice"), "", row.Item("Codice")))
-            Me.Dimensioni = CStr(IIf(row.IsNull("DimensioniMM"), -1, row.Item("DimensioniMM")))
+            Me.Dimensioni = CStr(IIf(row.IsNull("DimensioniMM"), "", row.Item("DimensioniMM")))
 
             Me.Documenti = CStr(IIf(row.IsNull("Documenti"), "", row.Item("Documenti")))
             Me.Disegni = CStr(IIf(row.IsNull("Disegni"), "", row.Item("Disegni")))
@@ -385,7 +385,7 @@ Public Class VasoEspansione
                 .Item("@Bloccato").Value = Me.Bloccato
                 .Item("@Programma").Value = TERMOLOG.Strumenti.Programma.ProgressivoProgramma()
                 .Item("@Preferito").Value = Me.Preferito
-                .Item("@Note").Value = Nothing
+                .Item("@Note").Value = IIf(String.IsNullOrEmpty(Me.Note), Nothing, Me.Note)
 
                 .Item("@Immagine").Value = Me.Immagine
 
