@@ -499,7 +499,7 @@ Public Class clAnagrafica
 
             Return True
         Catch ex As Exception
-            Return True
+            Return False
         Finally
             If chiudiConnessione Then clHelperDBSqlCE.ChiudiDB(cnn)
         End Try
@@ -518,13 +518,17 @@ Public Class clAnagrafica
 
     Public Shared Sub TogglePreferito(id As Integer, nomedb As String)
         Dim sqlite As SqlCeConnection = clHelperDBSqlCE.getConnection(nomedb)
-        Dim cmd As SqlCeCommand = sqlite.CreateCommand
+        Try
+            Using cmd As SqlCeCommand = sqlite.CreateCommand
 
-        ' ~ flips the bit column in place, so no prior read is needed. id is an Integer, so the
-        ' text it adds holds only digits.
-        cmd.CommandText = "UPDATE Anagrafica SET Preferito=~Preferito WHERE idanagrafica=" & id.ToString
-        cmd.ExecuteNonQuery()
-        sqlite.Close()
+                ' ~ flips the bit column in place, so no prior read is needed. id is an Integer, so the
+                ' text it adds holds only digits.
+                cmd.CommandText = "UPDATE Anagrafica SET Preferito=~Preferito WHERE idanagrafica=" & id.ToString
+                cmd.ExecuteNonQuery()
+            End Using
+        Finally
+            sqlite.Close()
+        End Try
     End Sub
 
     Public Overloads Function WriteOnDBSqlce(nomeDB As String, Optional ByVal nonModificareData As Boolean = False, Optional ByVal CercaPerGUID As Boolean = False) As Boolean
@@ -642,6 +646,7 @@ Public Class clAnagrafica
 
                 .Item("@DatiUguali").Value = Me.DatiUguali
 
+                Err.Clear()
                 If newdato Then
                     Me.ID = DAAnagrafica.InsertNew(nomeDB, cmd)
                 Else
@@ -651,6 +656,7 @@ Public Class clAnagrafica
                         DAAnagrafica.Update(nomeDB, cmd)
                     End If
                 End If
+                If Err.Number <> 0 Then Return False
 
 
             End With
@@ -1290,10 +1296,15 @@ Public Class clAnagrafica
         Dim mydati As Text.StringBuilder
         Dim Err As Boolean
         mydati = New Text.StringBuilder
-        errore = ""
+        If errore Is Nothing Then errore = ""
         ' An unsaved record (ID 0) stops the check at once and counts as an error.
         If Me.ID = 0 Then
             mydati.AppendLine(My.Resources.Selezionare_una_persona_o_impr)
+            If errore <> "" Then
+                errore = errore + vbNewLine + My.Resources.Dati_anagrafici + vbNewLine + mydati.ToString
+            Else
+                errore = mydati.ToString
+            End If
             Return True
         End If
         ' A person (no RagioneSociale) needs first name, last name and tax code. A company needs a
