@@ -111,12 +111,12 @@ Public Class clBatteriaAccumulo
         ' This is True only when the connection was obtained here, and only then is it closed in
         ' Finally. A connection passed in by the caller stays open.
         Dim usaTransazioneEsterna As Boolean
+        ' Zero is never a stored id, so it returns 0 without querying.
+        If (_id = 0) Then Return 0
         If (connection Is Nothing) Then
             connection = clHelperDBSqlCE.getConnection
             usaTransazioneEsterna = True
         End If
-        ' Zero is never a stored id, so it returns 0 without querying.
-        If (_id = 0) Then Return 0
         ' A closed or broken connection returns 0 without touching the database.
         If connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then Return 0
         Using myCommand As SqlCeCommand = connection.CreateCommand
@@ -423,7 +423,7 @@ Public Class clBatteriaAccumulo
         writer.WriteAttributeString("Protetto", Me.Protetto)
         writer.WriteAttributeString("Bloccato", Me.Bloccato)
         writer.WriteAttributeString("Preferito", Me.Preferito)
-        writer.WriteAttributeString("dataModifica", Me.DataModifica)
+        writer.WriteAttributeString("dataModifica", Me.DataModifica.ToString("s", System.Globalization.CultureInfo.InvariantCulture))
         writer.WriteAttributeString("Programma", Me.Programma)
         writer.WriteAttributeString("Autore", Me.Autore)
         writer.WriteAttributeString("Cloud", Me.Cloud)
