@@ -73,12 +73,17 @@ Public Class clCollezioneComuni
                 str.Append(Riga("Zona").ToString & "|")
                 ' N0 uses the current culture's group separator, so 2404 reads "2.404" under
                 ' Italian settings.
-                str.Append(CType(Riga("Gradigiorno"), Integer).ToString("N0") & "|")
-                str.Append(CType(Riga("Altezza"), Integer).ToString("N0") & "|")
+                str.Append(CType(Riga("Gradigiorno"), Integer).ToString("N0"))
+                str.Append("|")
+                str.Append(CType(Riga("Altezza"), Integer).ToString("N0"))
+                str.Append("|")
                 ' Trif is rounded to a whole number, so 2.6 becomes "3".
-                str.Append(CType(Riga("Trif"), Single).ToString("N0") & "|")
-                str.Append(IIf(CBool(Riga("e_una_provincia")), "1", "0") & "|")
-                str.Append(IIf(CBool(Riga("protetto")), "1", "0") & "|")
+                str.Append(CType(Riga("Trif"), Single).ToString("N0"))
+                str.Append("|")
+                str.Append(IIf(CBool(Riga("e_una_provincia")), "1", "0"))
+                str.Append("|")
+                str.Append(IIf(CBool(Riga("protetto")), "1", "0"))
+                str.Append("|")
                 str.Append(Riga("Regione").ToString)
 
                 RitornoVal.Add(str.ToString)
