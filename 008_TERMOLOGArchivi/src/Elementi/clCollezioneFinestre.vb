@@ -320,6 +320,7 @@ Namespace Elementi
                 el.writeOnDB(nomeDB, False, False, False, connection)
             Next
             If destroy Then connection.Close()
+            Return True
         End Function
         ''' <summary>
         ''' Writes only the check flags and Uprima of each element, matched by Id. Str always uses
@@ -1131,6 +1132,7 @@ AZZERA_ID:
 
             NuovoID = elemento.Id
             NomeElemento = elemento.Nome
+            Return True
         End Function
         ''' <summary>
         ''' The name is cleaned with controlloStringaDaRegistrare. A suffix is searched for only
@@ -1181,6 +1183,7 @@ SKIP_SE_NOME_GIA_ESISTE:
             elemento.Id = 0
             elemento.writeOnDB(nomedb, False, False, False, connection)
             NuovoID = elemento.Id
+            IniettaElementoLocale = True
 ESCI:
             If destroy Then connection.Close()
         End Function
@@ -1311,12 +1314,12 @@ ESCI:
             End If
 
             Dim sqlArray As New List(Of String)
-            sqlArray.Add("DELETE FROM Finestre_Associazioni WHERE " & filtro & " IDFinestra=0 OR IDStruttura=0")
+            sqlArray.Add("DELETE FROM Finestre_Associazioni WHERE " & filtro & " (IDFinestra=0 OR IDStruttura=0)")
             ' TipoStruttura picks the table an association points to: 1 is Struttura, 4 is
             ' PontiTermici and 5 is Precalcolate. Rows whose target or window no longer exists are
             ' deleted here.
-            sqlArray.Add("DELETE FROM Finestre_Associazioni WHERE " & filtro & " (TipoStruttura=1 AND IDStruttura NOT IN (SELECT idStruttura FROM Struttura )) OR (TipoStruttura=4 AND IDStruttura NOT IN (SELECT id FROM PontiTermici )) OR " &
-                         "(TipoStruttura=5 AND IDStruttura NOT IN (SELECT id FROM Precalcolate )) OR (IDFinestra NOT IN (SELECT IDFinestra FROM Finestre))")
+            sqlArray.Add("DELETE FROM Finestre_Associazioni WHERE " & filtro & " ((TipoStruttura=1 AND IDStruttura NOT IN (SELECT idStruttura FROM Struttura )) OR (TipoStruttura=4 AND IDStruttura NOT IN (SELECT id FROM PontiTermici )) OR " &
+                         "(TipoStruttura=5 AND IDStruttura NOT IN (SELECT id FROM Precalcolate )) OR (IDFinestra NOT IN (SELECT IDFinestra FROM Finestre)))")
             ' Thermal-bridge rows (type 4) carry no height, so any nonzero H on them is reset.
             sqlArray.Add("UPDATE Finestre_Associazioni SET H=0 WHERE " & filtro & " TipoStruttura=4 AND H <> 0")
 
