@@ -665,6 +665,7 @@ Public Class clCollezionePavimenti
 						' value; otherwise it takes ube.
 						cmdw.CommandText = "SELECT * FROM Dispersioni WHERE verso='Esterno' AND idlocale=" & readerP("idlocale")
 						readerT = cmdw.ExecuteReader()
+						valoreCaricato = 0
 						If readerT.Read Then
 							valoreCaricato = dicValU.Item(readerP("idstruttura"))
 							' Zero or negative values are never written, so such records keep
@@ -707,6 +708,7 @@ Public Class clCollezionePavimenti
 						' 'Esterno' record takes ubi, and one with such a record takes ube.
 						cmdw.CommandText = "SELECT * FROM DispersioniNon WHERE verso='Esterno' AND idZona=" & readerP("idZona")
 						readerT = cmdw.ExecuteReader()
+						valoreCaricato = 0
 						If Not readerT.Read Then
 							valoreCaricato = dicValU.Item(readerP("idstruttura"))
 							If valoreCaricato > 0 Then
