@@ -661,7 +661,7 @@ Namespace Elementi
                 Do While r.Read
                     If elenco2.Contains(r("descrizione").ToString.ToLower) Then
                         ' A later duplicate gets the first " (n)" suffix, n from 1 to 1000, that
-                        ' is not among the original descriptions. Example: "Angolo" then "angolo"
+                        ' is not among the descriptions already in use. Example: "Angolo" then "angolo"
                         ' turns the second into "angolo (1)".
                         For i As Integer = 1 To 1000
                             nPont = r("descrizione").ToString & String.Format(" ({0})", i.ToString)
@@ -669,6 +669,7 @@ Namespace Elementi
                                 Exit For
                             End If
                         Next
+                        elenco.Add(nPont.ToLower)
                         cmd.CommandText = String.Format("UPDATE PontiTermici SET descrizione=@descrizione WHERE id={0}", r("id").ToString)
                         cmd.Parameters.AddWithValue("@descrizione", nPont)
                         cmd.ExecuteNonQuery()
@@ -1073,6 +1074,8 @@ Namespace Elementi
 
                 End If
             End While
+            r.Close()
+            cmd.Dispose()
             If closex Then
                 connection.Close()
             End If
@@ -1155,7 +1158,7 @@ nomeImpostato:
             End If
             NuovoID = elemento.Id
             NomeElemento = elemento.Nome
-            Return IniettaElemento
+            Return True
         End Function
         '
 
@@ -1269,7 +1272,7 @@ nextname:
                 cmd.CommandText = "SELECT DISTINCT Percorso FROM PontiTermici"
                 Dim r As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader()
                 Do While r.Read
-                    If r(0) IsNot System.DBNull.Value OrElse r(0) <> "" Then
+                    If r(0) IsNot System.DBNull.Value AndAlso r(0) <> "" Then
                         riTorno.Add(r(0).ToString)
                     End If
                 Loop
