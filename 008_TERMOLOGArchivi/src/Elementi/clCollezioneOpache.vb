@@ -116,7 +116,7 @@ Namespace Elementi
         ''' </summary>
         Public Sub RetrieveFromDBFastLite(_nomeDb As String, usaData As Boolean, dataModifica As Date, solosync As Boolean)
             Dim sql As String = "SELECT * FROM Struttura"
-            If usaData Then sql &= String.Format(" WHERE (((Struttura.[datamodifica])>'{0}'))", dataModifica.ToString("MM/dd/yyyy HH:mm:ss"))
+            If usaData Then sql &= String.Format(" WHERE (((Struttura.[datamodifica])>'{0}'))", dataModifica.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture))
             If solosync Then sql &= IIf(usaData, " AND", " WHERE") & " sync<>0"
             CaricaStrutture(_nomeDb, sql & " ORDER BY descrizione")
         End Sub

@@ -359,8 +359,7 @@ Public Class clCollezionePrecalcolate
         On Error Resume Next
         Me.Clear()
         Dim order As String
-        ' Values without their own case, such as codice_desc, get the same natural order as
-        ' naturale.
+        ' Values without their own case get the same natural order as naturale.
         Select Case ordina
             Case E_ORDINA_PRECAL.Trasmittanza_asc : order = "valore ASC"
             Case E_ORDINA_PRECAL.spessore_asc : order = "spessore ASC"
@@ -371,6 +370,7 @@ Public Class clCollezionePrecalcolate
             Case E_ORDINA_PRECAL.Descrizione_asc : order = "descrizione ASC"
             Case E_ORDINA_PRECAL.id_asc : order = "Id ASC"
             Case E_ORDINA_PRECAL.codice_asc : order = "codice ASC"
+            Case E_ORDINA_PRECAL.codice_desc : order = "codice DESC"
             Case E_ORDINA_PRECAL.c1_asc : order = "capacita ASC"
             Case E_ORDINA_PRECAL.c1_desc : order = "capacita DESC"
             Case E_ORDINA_PRECAL.yie_asc : order = "yie ASC"
@@ -483,7 +483,7 @@ Public Class clCollezionePrecalcolate
         If usaData Then
             ' The date is written as month/day/year with a 24-hour time and compared with
             ' datamodifica as a literal.
-            qry &= String.Format(" WHERE (((Precalcolate.[datamodifica])>'{0}'))", dataModifica.ToString("MM/dd/yyyy HH:mm:ss"))
+            qry &= String.Format(" WHERE (((Precalcolate.[datamodifica])>'{0}'))", dataModifica.ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture))
         End If
         If solosync Then
             ' The placeholder is filled below. It becomes AND after the date filter, or WHERE when
@@ -623,6 +623,7 @@ Uscire:
         NomeElemento = elemento.Nome
 
         If mustClose Then connection.Close()
+        Return True
     End Function
 
     ''' <summary> iniezione di una Precalcolata locale in database, per le importazioni locali </summary>
@@ -683,6 +684,8 @@ Repeat:
 
         NuovoID = elemento.Id
         NomeElemento = elemento.Nome
+        If mustClose Then connection.Close()
+        Return True
 Uscire:
         If mustClose Then connection.Close()
     End Function
