@@ -124,7 +124,7 @@ Namespace Elementi
                     cmd.CommandText = sql.ToString
                     Dim par0 = cmd.Parameters.Add(New SqlCeParameter("@data", SqlDbType.DateTime))
                     par0.Value = data
-                    Dim reader As SqlCeDataReader = cmd.ExecuteReader
+                    Using reader As SqlCeDataReader = cmd.ExecuteReader
                     ' A NULL in any read column makes GetString or GetBoolean throw; the exception
                     ' is logged and rows added before it stay in the list.
                     Do While reader.Read
@@ -140,6 +140,7 @@ Namespace Elementi
 
                         Add(ana)
                     Loop
+                    End Using
 
                 Catch ex As Exception
                     Log.WriteException(ex)
