@@ -194,7 +194,9 @@ Namespace Elementi
             lista.OrdinaMarcaModello = True
             lista.readFromDB(Nothing, "", False, False, 0, 0, " ASC")
             For Each batt In lista
-                GetListaNomi.Add(String.Format("{0} {1}", batt.Marca, batt.Modello))
+                Dim nome As String = String.Format("{0} {1}", batt.Marca, batt.Modello)
+                If ToLow Then nome = nome.ToLower
+                GetListaNomi.Add(nome)
             Next
         End Function
         Public Shared Function EsisteGUID(ByRef connection As SqlServerCe.SqlCeConnection, guid As String, ByRef Nome As String, ByRef datalocale As Date) As Boolean
