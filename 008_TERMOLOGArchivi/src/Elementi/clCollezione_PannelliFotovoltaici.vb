@@ -126,6 +126,7 @@ Partial Public Class clCollezione_PannelliFotovoltaici
                         el.readDataFromRecord(reader)
                         Me.Add(el)
                     End While
+                    reader.Close()
                 Catch ex As Exception
                     LogWriter.Log.WriteException(ex)
                 Finally
@@ -181,6 +182,7 @@ Partial Public Class clCollezione_PannelliFotovoltaici
                         el.DataModifica = reader.GetDateTime(5)
                         Me.Add(el)
                     End While
+                    reader.Close()
                 Catch ex As Exception
                     LogWriter.Log.WriteException(ex)
                 Finally
@@ -256,6 +258,7 @@ nuovoGuid:
         elemento.idDB = elemento.writeOnDB(Nothing, Manuale)
 
         NuovoID = elemento.idDB
+        Ris = NuovoID > 0
         NomeElemento = elemento.Marca + " " + elemento.Modello
 
         Return Ris
