@@ -137,6 +137,7 @@ Namespace Elementi
                     Catch ex As Exception
                         LogWriter.Log.WriteException(ex)
                     Finally
+                        If rs IsNot Nothing Then rs.Close()
                         If (DisposeOfIt = True) Then connection.Close()
                     End Try
                 End Using
@@ -193,6 +194,7 @@ Namespace Elementi
                     Catch ex As Exception
                         LogWriter.Log.WriteException(ex)
                     Finally
+                        If rs IsNot Nothing Then rs.Close()
                         If (DisposeOfIt = True) Then connection.Close()
                     End Try
                 End Using
