@@ -47,12 +47,13 @@ Public Class clCollezioneValvoleTermostatiche
                     If ordine IsNot Nothing AndAlso ordine.Trim().ToUpper() = "DESC" Then verso = " DESC"
                     comand.CommandText += String.Format(" ORDER BY Marca {0},modello {0}, diametro", verso)
                 End If
-                Dim rdr As SqlCeDataReader = comand.ExecuteReader()
+                Using rdr As SqlCeDataReader = comand.ExecuteReader()
                 While rdr.Read
                     Dim n As New clValvolaTermostatica
                     n.readDataFromRecord(rdr)
                     Add(n)
                 End While
+                End Using
             Catch ex As Exception
                 ' Errors are logged and swallowed, so the list may hold only the records read
                 ' before the failure.

@@ -56,7 +56,7 @@ Namespace Elementi
                         cmd.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, tipo", ordineSql)
                     End If
 
-                    Dim rdr As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader()
+                    Using rdr As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader()
                     While rdr.Read
                         Dim Sonda As New clRipartitore
                         Sonda.readDataFromRecord(rdr)
@@ -64,6 +64,7 @@ Namespace Elementi
                         ' on the same list duplicates them.
                         Me.Add(Sonda)
                     End While
+                    End Using
                 Catch ex As Exception
                     ' Errors are logged and swallowed; rows read before the failure stay in the
                     ' list.
