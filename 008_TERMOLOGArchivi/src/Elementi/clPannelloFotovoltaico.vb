@@ -116,14 +116,15 @@ Namespace Elementi
                     ' parameter. It must name a table that has a Modello column.
                     cmd.CommandText = String.Format("SELECT DISTINCT Modello FROM {0} ORDER BY Modello", tabella)
 
-                    Dim tabellaizata As SqlCeDataReader = cmd.ExecuteReader()
+                    Using tabellaizata As SqlCeDataReader = cmd.ExecuteReader()
 
 
-                    Do While tabellaizata.Read
-                        ' NULL models are skipped. DISTINCT and ORDER BY already make the list
-                        ' unique and sorted.
-                        If Not tabellaizata.GetValue(0) Is System.DBNull.Value Then listaAutoComplete.Add(tabellaizata.GetString(0))
-                    Loop
+                        Do While tabellaizata.Read
+                            ' NULL models are skipped. DISTINCT and ORDER BY already make the list
+                            ' unique and sorted.
+                            If Not tabellaizata.GetValue(0) Is System.DBNull.Value Then listaAutoComplete.Add(tabellaizata.GetString(0))
+                        Loop
+                    End Using
 
                 Catch ex As System.Exception
                     LogWriter.Log.WriteException(ex)
@@ -161,16 +162,17 @@ Namespace Elementi
 
                     cmd.CommandText = "SELECT Max(PotenzaNominale) as Massimo, Min(PotenzaNominale) as Minimo FROM PannelliFotovoltaici"
 
-                    Dim tabellaizata As SqlCeDataReader = cmd.ExecuteReader()
+                    Using tabellaizata As SqlCeDataReader = cmd.ExecuteReader()
 
 
-                    Do While tabellaizata.Read
-                        ' On an empty table MAX and MIN return NULL. Converting DBNull to Double
-                        ' throws, the error is logged, and massimo and minimo keep the values they
-                        ' came in with.
-                        massimo = tabellaizata.GetValue(0)
-                        minimo = tabellaizata.GetValue(1)
-                    Loop
+                        Do While tabellaizata.Read
+                            ' On an empty table MAX and MIN return NULL. Converting DBNull to Double
+                            ' throws, the error is logged, and massimo and minimo keep the values they
+                            ' came in with.
+                            massimo = tabellaizata.GetValue(0)
+                            minimo = tabellaizata.GetValue(1)
+                        Loop
+                    End Using
 
                 Catch ex As System.Exception
                     LogWriter.Log.WriteException(ex)
@@ -208,11 +210,12 @@ Namespace Elementi
                     cmd.Parameters.Add(New SqlCeParameter("@_c1", SqlDbType.NVarChar)).Value = If(marca, "")
                     cmd.Parameters.Add(New SqlCeParameter("@_c2", SqlDbType.NVarChar)).Value = If(modello, "")
 
-                    Dim dr As SqlCeDataReader = cmd.ExecuteReader()
+                    Using dr As SqlCeDataReader = cmd.ExecuteReader()
 
-                    Do While dr.Read
-                        idpannello = dr("id")
-                    Loop
+                        Do While dr.Read
+                            idpannello = dr("id")
+                        Loop
+                    End Using
                 Catch ex As System.Exception
                     LogWriter.Log.WriteException(ex)
                 Finally
@@ -240,14 +243,14 @@ Namespace Elementi
             ' 0.
             idDB = Nothing
 
+            ' An _id of 0 equals Nothing, so the call returns 0 without querying.
+            If _id = Nothing Then Return Nothing
+
             Dim createconne As Boolean
             If connection Is Nothing Then
                 connection = clHelperDBSqlCE.getConnection
                 createconne = True
             End If
-
-            ' An _id of 0 equals Nothing, so the call returns 0 without querying.
-            If _id = Nothing Then Return Nothing
             If connection Is Nothing Then Return Nothing
             ' The connection must already be open, whether passed in or taken from
             ' clHelperDBSqlCE. A closed or broken one makes the call return 0.
@@ -283,15 +286,15 @@ Namespace Elementi
 
             idDB = Nothing
 
+            ' In Visual Basic a Nothing string also equals "", so a missing GUID returns 0 without
+            ' querying.
+            If _guid = "" Then Return Nothing
+
             Dim createconne As Boolean
             If connection Is Nothing Then
                 connection = clHelperDBSqlCE.getConnection
                 createconne = True
             End If
-
-            ' In Visual Basic a Nothing string also equals "", so a missing GUID returns 0 without
-            ' querying.
-            If _guid = "" Then Return Nothing
             If connection Is Nothing Then Return Nothing
             If (connection.State = ConnectionState.Closed) Or (connection.State = ConnectionState.Broken) Then Return Nothing
 
@@ -579,7 +582,12 @@ Namespace Elementi
 
                     cmd.ExecuteNonQuery()
 
-                    If Me.idDB > 0 Or CercaConGUID Then
+                    If CercaConGUID Then
+                        cmd.CommandText = "SELECT [id] FROM PannelliFotovoltaici WHERE [GUID]=@_c0"
+                        cmd.Parameters.Clear()
+                        cmd.Parameters.Add(New SqlCeParameter("@_c0", SqlDbType.NVarChar)).Value = Me.GUID
+                        newID = cmd.ExecuteScalar()
+                    ElseIf Me.idDB > 0 Then
                         newID = idDB
                     Else
                         ' @@IDENTITY is read on the same connection right after the INSERT, giving

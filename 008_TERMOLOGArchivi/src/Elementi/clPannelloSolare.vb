@@ -318,9 +318,14 @@ Public Class clPannelloSolare
                 ' dataultimamodifica with the current time.
                 saveDataOnRecord(dbCmd, Not NonAggiornareData)
                 dbCmd.ExecuteNonQuery()
-                ' On an update the return value is the current idDB. When updating by GUID on an
-                ' object whose idDB is 0, it stays 0 although the row was written.
-                If idDB > 0 OrElse CercaConGUID Then
+                ' After an update by GUID the id is read back from the row, since idDB can be 0
+                ' or come from another archive. After an update by id it is idDB.
+                If CercaConGUID Then
+                    dbCmd.CommandText = "SELECT [id] FROM PannelliSolari WHERE [GUID]=@_c0"
+                    dbCmd.Parameters.Clear()
+                    dbCmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c0", SqlDbType.NVarChar)).Value = GUID
+                    sRet = dbCmd.ExecuteScalar()
+                ElseIf idDB > 0 Then
                     sRet = idDB
                 Else
                     ' SQL Server Compact runs one statement per command, so the new identity is
