@@ -665,9 +665,8 @@ Namespace Elementi
             cmd.Parameters.Add(New SqlCeParameter("@_c33", SqlDbType.Bit)).Value = Me.Cloud
             cmd.Parameters.Add(New SqlCeParameter("@_c34", SqlDbType.Bit)).Value = Me.Protetto
             cmd.Parameters.Add(New SqlCeParameter("@_c35", SqlDbType.NVarChar)).Value = ControlliStringhe.controlloStringaDaRegistrare(Me.Percorso, False)
-            ' DataModifica is always stamped with the current time. NonAggiornareData only keeps
-            ' the old value for dataultimamodifica in @_c19.
-            cmd.Parameters.Add(New SqlCeParameter("@_c36", SqlDbType.DateTime)).Value = Now
+            ' DataModifica follows aggiornadata in the same way as dataultimamodifica in @_c19.
+            cmd.Parameters.Add(New SqlCeParameter("@_c36", SqlDbType.DateTime)).Value = If(aggiornadata, Now, Me.DataModifica)
             cmd.Parameters.Add(New SqlCeParameter("@_c37", SqlDbType.NVarChar)).Value = ControlliStringhe.controlloStringaDaRegistrare(Me.Capitolato, False)
 
             cmd.Parameters.Add(New SqlCeParameter("@_c38", SqlDbType.Bit)).Value = Me.Sync

@@ -102,7 +102,10 @@ Public Class clPannelloSolare
         End If
         ' The connection is not opened here. A closed or broken one, or an id of 0, returns 0
         ' without querying.
-        If _id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then Return 0
+        If _id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then
+            If proprioConnection AndAlso connection IsNot Nothing Then connection.Close()
+            Return 0
+        End If
         Using dbCmd As SqlServerCe.SqlCeCommand = connection.CreateCommand
             Try
                 dbCmd.CommandText = "SELECT * FROM [PannelliSolari] WHERE [id]=@_c1"
@@ -402,9 +405,8 @@ Public Class clPannelloSolare
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c41", SqlDbType.Bit)).Value = Me.Cloud
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c42", SqlDbType.Bit)).Value = Protetto
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c43", SqlDbType.NVarChar)).Value = controlloStringaDaRegistrare(Percorso, False)
-        ' DataModifica is set to the current time on every save, even when aggiornadata is False.
-        ' Only dataultimamodifica keeps the loaded value.
-        cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c44", SqlDbType.DateTime)).Value = Now
+        ' DataModifica follows aggiornadata in the same way as dataultimamodifica.
+        cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c44", SqlDbType.DateTime)).Value = If(aggiornadata, Now, DataModifica)
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c45", SqlDbType.NVarChar)).Value = controlloStringaDaRegistrare(Capitolato, False)
         cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@_c46", SqlDbType.Bit)).Value = Sync
 
@@ -506,14 +508,12 @@ Public Class clPannelloSolare
             TempStagnazione = Val(reader.ReadElementString("TempStagnazione"))
             PortataVolumNominale = Val(reader.ReadElementString("PortataVolumNominale"))
             MaxSovrapressEserc = Val(reader.ReadElementString("MaxSovrapressEserc"))
-            StimaApporto = reader.ReadElementString("StimaApporto")
+            StimaApporto = Val(reader.ReadElementString("StimaApporto"))
             IAM = Val(reader.ReadElementString("IAM"))
             ' A trailing sync element, when present, overrides the attribute read above. WriteXml
             ' writes only the attribute.
             If reader.Name = "sync" Then
                 Sync = reader.ReadElementString("sync")
-            Else
-                Sync = False
             End If
             reader.ReadEndElement()
 
