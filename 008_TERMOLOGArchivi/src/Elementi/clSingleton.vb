@@ -10,14 +10,16 @@ Public Class clSingleton
     Private Shared listaAutoComplete As New Generic.Dictionary(Of String, System.Windows.Forms.AutoCompleteStringCollection) ' lista di collection per autocompletare
 
     ''' <summary>
-    ''' Each table name is loaded once and the same collection instance is returned on later calls.
+    ''' Each table name is loaded until it yields values, then the same collection instance is returned on later calls.
     ''' Because of On Error Resume Next, any failure here makes the function return Nothing instead
     ''' of raising.
     ''' </summary>
     Public Shared Function getListaAutoComplete(ByVal tabella As String) As System.Windows.Forms.AutoCompleteStringCollection
         On Error Resume Next
         If Not listaAutoComplete.ContainsKey(tabella) Then ' se non e' già presente lo inserisco
-            listaAutoComplete.Add(tabella, CaricaAutoCompleteSql(tabella))
+            Dim nuovaCollezione As System.Windows.Forms.AutoCompleteStringCollection = CaricaAutoCompleteSql(tabella)
+            If nuovaCollezione.Count = 0 Then Return nuovaCollezione
+            listaAutoComplete.Add(tabella, nuovaCollezione)
         End If
         Return listaAutoComplete.Item(tabella)
     End Function
@@ -29,7 +31,10 @@ Public Class clSingleton
 
         ' An unusable connection yields an empty collection, so callers always get a non-null
         ' list.
-        If connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then Return collezione
+        If connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then
+            If connection IsNot Nothing Then connection.Dispose()
+            Return collezione
+        End If
         ' This method owns the connection from getConnection and disposes it here, so every call
         ' opens its own.
         Using connection
