@@ -36,10 +36,10 @@ Public Class clValvolaTermostatica
                 Dim pDim As Integer = pPunti.Length - 1
 
                 ReDim pArrayKv(pDim)
-                ' The loop stops one short of the last piece, and that slot stays 0. This matches
-                ' text that ends with '|'. Example: "3;0.085|2;1.234|" splits into 3 pieces, so
+                ' The loop covers every piece. Text that ends with '|' leaves an empty last piece,
+                ' whose slot stays 0. Example: "3;0.085|2;1.234|" splits into 3 pieces, so
                 ' ArrayKv is {0.085, 1.234, 0}.
-                For pIndice = 0 To pDim - 1
+                For pIndice = 0 To pDim
                     ' A piece without ';' raises here. Under Resume Next that slot stays 0 and the
                     ' loop goes on.
                     pArrayKv(pIndice) = Val(pPunti(pIndice).Split(";")(1))
@@ -63,11 +63,10 @@ Public Class clValvolaTermostatica
                 ' i of each comes from the same 'Punti;Kv' piece. "3;0.085|2;1.234|" gives {3, 2,
                 ' 0}.
                 ReDim pArrayPos(pDim)
-                For pIndice = 0 To pDim - 1
-                    ' This uses VB's implicit string-to-Double conversion, which follows the
-                    ' current culture, unlike Val in ArrayKv. If ArrayKv was read first, the
-                    ' commas in Regolazioni are already dots.
-                    pArrayPos(pIndice) = pPunti(pIndice).Split(";")(0)
+                For pIndice = 0 To pDim
+                    ' Commas are turned into dots and Val reads the value, as in ArrayKv, so the
+                    ' result does not depend on the culture or on whether ArrayKv was read first.
+                    pArrayPos(pIndice) = Val(pPunti(pIndice).Split(";")(0).Replace(",", "."))
                 Next
             End If
             Return pArrayPos
@@ -379,6 +378,9 @@ Public Class clValvolaTermostatica
         End If
         If Not tabella.Item("Codice") Is DBNull.Value Then
             Me.Codice = tabella.Item("Codice")
+        End If
+        If Not tabella.Item("Materiale") Is DBNull.Value Then
+            Me.Materiale = tabella.Item("Materiale")
         End If
 
     End Sub
