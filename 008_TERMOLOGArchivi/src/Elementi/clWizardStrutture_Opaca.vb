@@ -180,8 +180,8 @@ Public Class clWizardStrutture_Opaca
 #End Region
 #Region "FUNZIONI"
     Public Function CalcolaU() As Single
-        ' If Opaca.CalcolaU raises an error, the function returns 0, the default for Single.
-        On Error Resume Next
+        ' If Opaca.CalcolaU raises an error, it is passed on to the caller.
+        On Error GoTo 0
         CalcolaU = Opaca.CalcolaU(Materiali)
     End Function
     Public Function GetPosizioneIdealeCappotto(interno As Boolean) As Integer
