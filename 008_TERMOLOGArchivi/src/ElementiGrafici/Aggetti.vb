@@ -33,7 +33,6 @@ Namespace ElementiGrafici
         End Function
 
         Public Sub ReadXml(ByVal reader As XmlReader)
-            On Error Resume Next
             ' Accepts both the short "a"/"h" names and the longer "Aggetti"/"Aggetto" names. On
             ' any other element the list is left unchanged.
             If reader.Name = "a" OrElse reader.Name = "Aggetti" Then
