@@ -1502,7 +1502,7 @@ Namespace ElementiGrafici
 
 
                     Case ETIPO.GUIDA
-                        Linea = System.Drawing.Pens.RoyalBlue
+                        Linea = New Pen(Color.RoyalBlue)
                         Linea.DashStyle = Drawing.Drawing2D.DashStyle.Dot
 
 
@@ -1669,7 +1669,7 @@ Namespace ElementiGrafici
                         BrushTesto = System.Drawing.Brushes.Black
 
                     Case ETIPO.OSTACOLO
-                        Linea = System.Drawing.Pens.Gray
+                        Linea = New Pen(Color.Gray)
                         Linea.Width = 2
                         BrushInterno = New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(100, Color.White.R, Color.White.G, Color.White.B))
 
@@ -1828,7 +1828,7 @@ Namespace ElementiGrafici
         Public Function GetPoligonoProiettato(Optional ByVal dx As Double = 0, Optional ByVal dy As Double = 0) As WW.Math.Geometry.Polygon2D
             On Error Resume Next
 
-            If Punti.Count < 3 Then Return Nothing
+            If Punti3D.Count < 3 Then Return Nothing
 
             Dim poligono As New WW.Math.Geometry.Polygon2D()
 
@@ -2211,7 +2211,7 @@ Namespace ElementiGrafici
                 Next
             Else
                 For j As Integer = Punti3D.Count - 1 To 0 Step -1
-                    Dim pp As Punto3D = Punti3D(j)
+                    Dim pp As Punto3D = Punti3D(Punti3D.Count - 1 - j)
 
                     If Double.IsNaN(curvePoly.Item(j).X) OrElse Double.IsNaN(curvePoly.Item(j).Y) Then
                         Continue For
