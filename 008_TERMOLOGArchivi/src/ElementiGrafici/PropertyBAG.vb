@@ -50,6 +50,8 @@ Namespace ElementiGrafici
 				End If
 				If reader.Name = "f2" Or reader.Name = "FattoreEsposizioneManuale" Then
 					Me.FattoreEsposizioneManuale = reader.ReadElementString
+				Else
+					Me.FattoreEsposizioneManuale = False
 				End If
 
 				' WriteXml omits this when False, so absence means False rather than keeping the
