@@ -228,8 +228,8 @@ Partial Public Class Struttura
         y = Me.Grafica.PuntoTesto.Y + dy
         Me.Grafica.PuntoTesto = New PointF(x, y)
 
-        ' Only ALBERO has its centre moved here. Z values in Punti3D are never changed.
-        If Tipo = E_TIPO_OGGETTO_DISPERSIONI.ALBERO Then
+        ' For ALBERO and COLONNINE the centre is moved too. Z values in Punti3D are never changed.
+        If Tipo = E_TIPO_OGGETTO_DISPERSIONI.ALBERO OrElse Tipo = E_TIPO_OGGETTO_DISPERSIONI.COLONNINE Then
             centroAlbero = New WW.Math.Point2D(centroAlbero.X + dx, centroAlbero.Y + dy)
         End If
 
@@ -782,7 +782,7 @@ Partial Public Class Struttura
 
         Else
 
-            orientazione = "N"
+            orientazione = "S"
 
         End If
 
