@@ -142,6 +142,7 @@ Namespace ElementiGrafici
                 Return False
             End If
             ' A window with no thickness is given 0.2 so that the inflated outset is not zero.
+            Dim spessoreIniziale As Single = Spessore
             If Spessore = 0 Then Spessore = 20 / 100
 
             Dim Va, Vb, Vc, Vd As WW.Math.Point2D
@@ -162,9 +163,9 @@ Namespace ElementiGrafici
             Else
                 WW.Math.Geometry.Polygon2D.Outset(poliglinea, 1 / 100)
             End If
-            ' From here on, Spessore is 0 whatever it held on entry. GetVertex does not read it
+            ' From here on, Spessore holds its value on entry again. GetVertex does not read it
             ' for windows, so the outline built above is unaffected.
-            Spessore = 0
+            Spessore = spessoreIniziale
             Dim p As New WW.Math.Point2D(x, y)
             If WW.Math.Geometry.Polygon2D.IsInside(p, poliglinea) Then Return True
 
@@ -827,8 +828,8 @@ Namespace ElementiGrafici
                 Dim d1 As Single = Sqrt((p1.X - p2.X) ^ 2 + (p1.Y - p2.Y) ^ 2)
                 Dim deltaConOggetto As Single = Sqrt((v1.X - v2.X) ^ 2 + (v1.Y - v2.Y) ^ 2)
                 If d1 < deltaConOggetto Then
-                    p1 = New Point2D(v2.X - dx2 * deltaInMetri, v2.Y - dy2 * deltaInMetri)
-                    p2 = New Point2D(v1.X + dx2 * deltaInMetri, v1.Y + dy2 * deltaInMetri)
+                    p1 = New Point2D(v1.X - dx2 * deltaInMetri, v1.Y - dy2 * deltaInMetri)
+                    p2 = New Point2D(v2.X + dx2 * deltaInMetri, v2.Y + dy2 * deltaInMetri)
                     w1 = New Vector2D(-dx2, -dy2)
                     w2 = New Vector2D(dx2, dy2)
                 End If
