@@ -318,17 +318,10 @@ Errore11:
 
                 arr = Math.Abs(arr)
                 arr2 = Math.Abs(arr2)
-                ' Stops when the halves differ by less than 0.1 square units, an absolute
-                ' threshold, or once cpoly passes 10. At most 12 cuts are tried, and the last one
-                ' is kept even if it is still unbalanced.
-                If (Math.Abs(arr - arr2) < soglia Or cpoly > 10) Then
-                    Exit While
-                End If
 
-                ' The side is chosen once, from the first unbalanced cut, and later cuts keep each
+                ' The side is chosen once, from the first cut, and later cuts keep each
                 ' half on its side. If the first cut at isol 0.5 already balances, as for a
-                ' rectangle, this never runs and PolyMetàMuro2 is returned whatever
-                ' BaricentroLocale is.
+                ' rectangle, the side is still chosen from it before the loop stops.
                 If IsMetàMuroPoligono = False Then
                     Dim m3PolyMetàMuro As Point2D = PolyMetàMuro.GetCentroid
                     Dim m3PolyMetàMuro2 As Point2D = PolyMetàMuro2.GetCentroid
@@ -340,6 +333,13 @@ Errore11:
                     End If
 
                     IsMetàMuroPoligono = True
+                End If
+
+                ' Stops when the halves differ by less than 0.1 square units, an absolute
+                ' threshold, or once cpoly passes 10. At most 12 cuts are tried, and the last one
+                ' is kept even if it is still unbalanced.
+                If (Math.Abs(arr - arr2) < soglia Or cpoly > 10) Then
+                    Exit While
                 End If
 
                 'restringo l' intervallo
@@ -382,7 +382,7 @@ Errore12:
             ' Only windows get a computed start; every other type returns the stored PuntoEsterno,
             ' ignoring Elle and both directions.
             If Tipo = E_TIPO_OGGETTO_DISPERSIONI.E_FINESTRA Then
-                If Grafica.Punti.Count >= 2 Then
+                If Grafica.Punti.Count >= 3 Then
                     ' Window start is the midpoint of Punti(1) and Punti(2).
                     xx = (Grafica.Punti(1).X + Grafica.Punti(2).X) / 2
                     y = (Grafica.Punti(1).Y + Grafica.Punti(2).Y) / 2
