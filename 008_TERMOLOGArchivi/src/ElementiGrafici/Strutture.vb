@@ -431,36 +431,40 @@ Namespace ElementiGrafici
                 ' The cloned collector takes the panel's new GUID and loses GUID_SI_H, GUID_SI_W
                 ' and its storage, so the copy starts unconnected.
                 If str2(i).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_TERMICO Then
-                    Dim solare As cl_SolareTermico
+                    Dim solare As cl_SolareTermico = Nothing
                     For y As Integer = 0 To ClGlobal.edificio.SolariTermici.Count - 1
                         If ClGlobal.edificio.SolariTermici(y).GUID = str2(i).GUID_Termico Then
                             solare = CType(ClGlobal.edificio.SolariTermici(y).Clone, cl_SolareTermico)
                             Exit For
                         End If
                     Next
-                    solare.GUID = newguid
-                    solare.GUID_SI_H = ""
-                    solare.GUID_SI_W = ""
-                    solare.GUID_ACCUMULO = ""
-                    solare.boolHoAccumulo = False
-                    ClGlobal.edificio.SolariTermici.Add(solare)
-                    str2(i).GUID_Termico = solare.GUID
+                    If solare IsNot Nothing Then
+                        solare.GUID = newguid
+                        solare.GUID_SI_H = ""
+                        solare.GUID_SI_W = ""
+                        solare.GUID_ACCUMULO = ""
+                        solare.boolHoAccumulo = False
+                        ClGlobal.edificio.SolariTermici.Add(solare)
+                        str2(i).GUID_Termico = solare.GUID
+                    End If
                 End If
 
                 ' Only the GUID of the photovoltaic clone is changed here; it matches the panel's
                 ' new GUID.
                 If str2(i).Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PANNELLO_FOTOVOLTAICO Then
-                    Dim solare As cl_SolareFotovoltaico
+                    Dim solare As cl_SolareFotovoltaico = Nothing
                     For y As Integer = 0 To ClGlobal.edificio.SolariFotovoltaici.Count - 1
                         If ClGlobal.edificio.SolariFotovoltaici(y).GUID = str2(i).GUID_Fotovoltaico Then
                             solare = CType(ClGlobal.edificio.SolariFotovoltaici(y).Clone, cl_SolareFotovoltaico)
                             Exit For
                         End If
                     Next
-                    solare.GUID = newguid
-                    ClGlobal.edificio.SolariFotovoltaici.Add(solare)
+                    If solare IsNot Nothing Then
+                        solare.GUID = newguid
+                        ClGlobal.edificio.SolariFotovoltaici.Add(solare)
 
-                    str2(i).GUID_Fotovoltaico = solare.GUID
+                        str2(i).GUID_Fotovoltaico = solare.GUID
+                    End If
                 End If
 
                 If cambiaGUIDLocale Then
