@@ -695,8 +695,8 @@ Public Class ElencoStrutturePerVerifica
         Next
 
         clHelperDBSqlCE.ApriConnessione(cnn, Nome_dbRelazioneCorrente(folderTemp), False)
-        ' Zones, ZNR and the btrx dictionaries are loaded only when still Nothing, so values set
-        ' beforehand by a caller are kept.
+        ' Zones and ZNR are loaded only when still Nothing, and the btrx dictionaries only when
+        ' Nothing or empty, so values set beforehand by a caller are kept.
         If ZoneRiscaldate Is Nothing Then
             Me.ZoneRiscaldate = New clCollezione_ZoneRiscaldate(progettoCorrente, folderTemp, False)
             ' For a single unit, only zones of that unit GUID are loaded, and only their
@@ -708,9 +708,9 @@ Public Class ElencoStrutturePerVerifica
             End If
         End If
 
-        ' The constructor already assigns an empty dictionary, so this loads only if the field was
-        ' reset to Nothing. With an empty dictionary every btrx falls back to 1.
-        If DizionarioBtrx Is Nothing Then Me.DizionarioBtrx = ZoneRiscaldate.GetBtrx("")
+        ' The constructor already assigns an empty dictionary, so this loads when the field is
+        ' Nothing or still empty.
+        If DizionarioBtrx Is Nothing OrElse DizionarioBtrx.Count = 0 Then Me.DizionarioBtrx = ZoneRiscaldate.GetBtrx("")
 
 
         If Me.CosaCertificazione = E_CERTIFICAZIONE.INTERO_EDIFICIO Then
@@ -724,7 +724,7 @@ Public Class ElencoStrutturePerVerifica
             Me.ZNR = New clCollezione_ZoneConfinanti(progettoCorrente, folderTemp)
             ZNR.RetrieveFromDB(cnn, True, False, False)
         End If
-        If Me.DizionarioBtrxZNR Is Nothing Then
+        If Me.DizionarioBtrxZNR Is Nothing OrElse Me.DizionarioBtrxZNR.Count = 0 Then
             Me.DizionarioBtrxZNR = ZNR.GetBtrx
         End If
 
@@ -837,8 +837,13 @@ Public Class ElencoStrutturePerVerifica
                             ' limit is left unscaled.
                             elemento_U.U_dbl = struttura.U / 1.3
                         End If
-                        elemento_U.insufflaggio = opaca.Insufflaggio
-                        elemento_U.UAnteOperam = opaca.UPrima
+                        If struttura.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_OPACA Then
+                            elemento_U.insufflaggio = opaca.Insufflaggio
+                            elemento_U.UAnteOperam = opaca.UPrima
+                        Else
+                            elemento_U.insufflaggio = pre.Insufflaggio
+                            elemento_U.UAnteOperam = pre.UPrima
+                        End If
                         elemento_U.TipoEVerso = Globale.GetEnumDescription(struttura.Tipo) & " " & struttura.verso
                         elemento_U.Yie = struttura.Yie
                         Me.Calcola_UMedia_Dispersioni(elemento_U, struttura)
