@@ -255,7 +255,9 @@ End Class
             Disperde = StrutturaDisperde(elementoFinestra)
             If Not Disperde Then Continue For
 
+            finestra = Nothing
             finestra = GetFinestra(elementoFinestra.id)
+            If finestra Is Nothing Then Continue For
 
             ' Only windows losing heat toward the outside are checked. A
             ' TipoIntervento_Legge90 of 0 includes them even when neither siTrasm nor
