@@ -93,10 +93,10 @@ Partial Public Class frm_Materiale
 
                     a = h : b = (l - (NUY - 1) * NUX) / NUY
                     For i = 1 To NUY
-                        ' In this branch tiles go upwards from oy, between oy - h and oy, while
-                        ' the vertical branch draws downwards.
-                        contesto.FillRectangle(st, ox, oy - a, b, a)
-                        contesto.DrawRectangle(bordo, ox, oy - a, b, a)
+                        ' Tiles run rightwards from ox, each the full height h from oy down, as
+                        ' in the vertical branch.
+                        contesto.FillRectangle(st, ox, oy, b, a)
+                        contesto.DrawRectangle(bordo, ox, oy, b, a)
                         ox = ox + b + NUX
                     Next i
                 Else
@@ -356,10 +356,9 @@ Partial Public Class frm_Materiale
                     If AL < 0.0F Then oy = oy + sNodo * Math.Cos(30 * angle1) * AL
 
                     ox = bk1 + sNodo : oy = oy + sNodo * Math.Cos(30 * angle1) * 2.0F
-                    ' Exit Sub leaves the method; nothing follows the Select, so this only ends
-                    ' the pattern.
-                    If ox > bk1 + l Then Exit Sub
-                    If oy > bk2 + h Then Exit Sub
+                    ' Exit Select leaves the Select, so this only ends the pattern.
+                    If ox > bk1 + l Then Exit Select
+                    If oy > bk2 + h Then Exit Select
                 Next cont1
 
 
@@ -542,8 +541,8 @@ Partial Public Class frm_Materiale
                 End If
 
                 If l > h Then
-                    ' Stone spacing is the short side over n2 + 1: h = 42 with n2 = 20 gives 2.
-                    sNodo = h / (n2 + 1)
+                    ' Stone spacing is the width over n2 + 1: l = 210 with n2 = 20 gives 10.
+                    sNodo = l / (n2 + 1)
                 Else
                     sNodo = l / (n2 + 1)
                 End If
@@ -638,7 +637,7 @@ Partial Public Class frm_Materiale
                     Next cont1
 
                     If l > h Then
-                        tmp3 = tmp3 + l / n2
+                        tmp3 = tmp3 + l / 30.0F
                     Else
                         tmp4 = tmp4 + sNodo * (1.0F - Rnd() / 2.0F)
 
@@ -657,6 +656,8 @@ Partial Public Class frm_Materiale
                 End If
 
                 d = IIf(l > h, l, h)
+                Dim statoGrafico As GraphicsState = contesto.Save()
+                contesto.IntersectClip(rc)
                 For i = 1 To 20
                     ' Parallel strokes rising at 45 degrees from a start h left of ox on the
                     ' bottom edge, spaced h / n1. These points are not passed through Clippax or
@@ -667,6 +668,7 @@ Partial Public Class frm_Materiale
                     contesto.DrawLine(bordo, p1, p2)
                     tmp3 = tmp3 + h / n1
                 Next i
+                contesto.Restore(statoGrafico)
 
             Case E_FILL_STANDARD.E_FILL_ISOLANTE
                 contesto.FillRectangle(st, rc)
@@ -706,7 +708,7 @@ Partial Public Class frm_Materiale
 
                         tmp3 = tmp3 + sNodo
 
-                        If tmp3 > ox + l - sNodo Then Exit Sub
+                        If tmp3 > ox + l - sNodo Then Exit Select
                         contesto.DrawArc(bordo, CInt(tmp3), CInt(tmp4), CInt(sNodo), CInt(sNodo), 0, -90)
 
                     Else
@@ -721,7 +723,7 @@ Partial Public Class frm_Materiale
                         contesto.DrawLine(bordo, tmp3 + sNodo / 2, tmp4 + sNodo, tmp3 + l - sNodo / 2, tmp4 + sNodo / 2)
 
                         tmp4 = tmp4 + sNodo
-                        If tmp4 > oy + h - sNodo / 2 Then Exit Sub
+                        If tmp4 > oy + h - sNodo / 2 Then Exit Select
                         contesto.DrawArc(bordo, CInt(tmp3 + l - sNodo), CInt(tmp4 + sNodo / 2 - sNodo), CInt(sNodo), CInt(sNodo), 90, -90)
 
                     End If
@@ -775,6 +777,8 @@ Partial Public Class frm_Materiale
                 End If
 
         End Select
+        bordo.Dispose()
+        st.Dispose()
     End Sub
 
 End Class
