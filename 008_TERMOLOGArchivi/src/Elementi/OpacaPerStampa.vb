@@ -423,7 +423,7 @@ Public Class OpacaPerStampa
         ' 7 the summer ones. Within each group the order is Ti, Te, Pi, Pe, as the mapping into
         ' Scheda_glaser shows.
         Dim pRecord As Object = Split(opaca.CCGlaserOLD, "|")
-        If pRecord Is Nothing Then ReDim pRecord(6)
+        If UBound(pRecord) < 7 Then ReDim pRecord(7)
         ' Horizontal or inclined layouts are treated as roofs when choosing the periodic
         ' transmittance limit.
         Dim pOrientaStruttura = ((opaca.Disposizione.ToLower = "orizzontale") Or (opaca.Disposizione.ToLower = "inclinata"))
@@ -602,7 +602,7 @@ Public Class OpacaPerStampa
         myDocument.MailMerge.ExecuteNestedGroup(dataset, ItemArray)
 
         ' These overrides apply in order and the last one that matches wins. A SuperBonus project
-        ' always ends False, SoloBonusFiscali otherwise forces True, and a project that is not
+        ' always ends True, SoloBonusFiscali otherwise forces True, and a project that is not
         ' SoloCERTIFICAZIONE is otherwise False.
         Dim boolVisControlloTrasm As Boolean = True
         If _StoStampandoAllegati Then
@@ -615,7 +615,7 @@ Public Class OpacaPerStampa
             boolVisControlloTrasm = True
         End If
         If progettoCorrente.SuperBonus Then
-            boolVisControlloTrasm = False
+            boolVisControlloTrasm = True
         End If
 
         '--------------------------------------------------------------------------- 
@@ -1573,10 +1573,10 @@ Public Class OpacaPerStampa
             If Not opaca.Sfasamento_Y11_Modulo = 0 Then AmmiintMod = Format(opaca.Sfasamento_Y11_Modulo, "#,##0.0")
 
             Dim AmmEstOr As String = "-"
-            If Not opaca.Sfasamento_Y11_Sfasamento = 0 Then AmmEstOr = Format(opaca.Sfasamento_Y22_Sfasamento, "#,##0.0")
+            If Not opaca.Sfasamento_Y22_Sfasamento = 0 Then AmmEstOr = Format(opaca.Sfasamento_Y22_Sfasamento, "#,##0.0")
 
             Dim AmmEstMod As String = "-"
-            If Not opaca.Sfasamento_Y11_Modulo = 0 Then AmmEstMod = Format(opaca.Sfasamento_Y22_Modulo, "#,##0.0")
+            If Not opaca.Sfasamento_Y22_Modulo = 0 Then AmmEstMod = Format(opaca.Sfasamento_Y22_Modulo, "#,##0.0")
 
             Dim TrasmPerY As String = "-"
             If Not opaca.Sfasamento_Y12_Modulo = 0 Then TrasmPerY = Format(opaca.Sfasamento_Y12_Modulo, "#,##0.000")
@@ -1618,6 +1618,8 @@ Public Class OpacaPerStampa
             myDocument.MailMerge.ExecuteNestedGroup(dataset, ItemArray)
 
         Else
+            dataset = New DataSet
+            dataset.Tables.Add("Scheda_inerzia")
 
             ItemArray.Clear()
             de = New DictionaryEntry("Scheda_inerzia", String.Empty)
@@ -2122,6 +2124,7 @@ Public Class OpacaPerStampa
             drawGT.Min = min_tempInt
             drawGT.Passo = 5
             drawGT.PassoPiccolo = 1
+            drawGT.FontTesti.Dispose()
             drawGT.FontTesti = New Font("tahoma", (pdimensFont))
             drawGT.FormatoTesto = "#,##0"
 
@@ -2190,13 +2193,14 @@ Public Class OpacaPerStampa
                     alz_Xieinv = pDisegnoOpaca.BoxDisegno.Height * 0.1
                     drawPress.Disegna(objGraphics, pDisegnoOpaca.BoxDisegno.Left, pDisegnoOpaca.BoxDisegno.Top + alz_Xieinv, pDisegnoOpaca.BoxDisegno.Height - (2 * alz_Xieinv), pScalaStampa, False)
                 Else
-                    alz_Xieinv = pDisegnoOpaca.BoxDisegno.Height * 0.1
+                    alz_Xieinv = pDisegnoOpaca.BoxDisegno.Width * 0.1
                     drawPress.Disegna(objGraphics, pDisegnoOpaca.BoxDisegno.Left + alz_Xieinv, pDisegnoOpaca.BoxDisegno.Top, pDisegnoOpaca.BoxDisegno.Width - (2 * alz_Xieinv), pScalaStampa, True)
                 End If
                 drawGT.Max = max_pVapore
                 drawGT.Min = min_pVapore
                 drawGT.Passo = 500
                 drawGT.PassoPiccolo = 100
+                drawGT.FontTesti.Dispose()
                 drawGT.FontTesti = New Font("tahoma", (pdimensFont))
                 drawGT.FormatoTesto = "#,##0"
 
@@ -2209,6 +2213,8 @@ Public Class OpacaPerStampa
             Dim nomeFileDis As String = System.IO.Path.Combine(Programma.Folder_Immagini, "ss" & opaca.Id & "_" & (i + 1).ToString & ".bmp")
 
 
+            drawGT.FontTesti.Dispose()
+            objGraphics.Dispose()
             bm.Save(nomeFileDis, Imaging.ImageFormat.Bmp)
             bm.Dispose()
         Next
