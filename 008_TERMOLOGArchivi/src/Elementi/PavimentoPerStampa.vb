@@ -194,6 +194,7 @@ Public Class PavimentoPerStampa
         objFieldCol.Add(objTableCol)
 
         Dim XX As Drawing.Image
+        Dim Originale As Drawing.Image
 
         Dim Destinazione As String = Path.Combine(Folder_ArchiviImmagini(), Immagine)
         Dim nessunaDiff As Double = 30
@@ -201,7 +202,9 @@ Public Class PavimentoPerStampa
 
         If File.Exists(Destinazione) Then
 
-            XX = TERMOLOG.Strumenti.Immagini.Ridimensiona(TERMOLOG.Strumenti.Immagini.CaricaImmagine(Destinazione), 600)
+            Originale = TERMOLOG.Strumenti.Immagini.CaricaImmagine(Destinazione)
+            XX = TERMOLOG.Strumenti.Immagini.Ridimensiona(Originale, 600)
+            Originale.Dispose()
 
         Else
 
@@ -227,7 +230,11 @@ Public Class PavimentoPerStampa
             ' If neither the custom image nor a default for this Tipo exists, XX stays Nothing and
             ' the picture field merges empty. A Tipo outside these cases keeps the custom path,
             ' which was already found missing.
-            If File.Exists(Destinazione) Then XX = TERMOLOG.Strumenti.Immagini.Ridimensiona(TERMOLOG.Strumenti.Immagini.CaricaImmagine(Destinazione), 600)
+            If File.Exists(Destinazione) Then
+                Originale = TERMOLOG.Strumenti.Immagini.CaricaImmagine(Destinazione)
+                XX = TERMOLOG.Strumenti.Immagini.Ridimensiona(Originale, 600)
+                Originale.Dispose()
+            End If
 
         End If
 
@@ -481,6 +488,7 @@ Public Class PavimentoPerStampa
 
         wordDocument.Save(NomeFileFinale)
         wordDocument.Close()
+        If XX IsNot Nothing Then XX.Dispose()
 
     End Sub
 
