@@ -180,6 +180,7 @@ Public Class CondizioniAlContorno
         End If
 
         Me.idStruttura = rs("idStruttura")
+        If Not IsDBNull(rs("Nome")) Then Me.Nome = rs("Nome")
         Me.TipoCalcolo = rs("TIPO_CALCOLO")
         Me.ClasseEdificio = rs("classe_edificio")
         Me.ProduzioneVapore = rs("Produzione_vapore_G")
@@ -208,8 +209,10 @@ Public Class CondizioniAlContorno
         On Error Resume Next
 
         Dim connection As SqlServerCe.SqlCeConnection = clHelperDBSqlCE.getConnectionWrite(nomeDb)
+        Dim tr As SqlServerCe.SqlCeTransaction = connection.BeginTransaction()
 
         Using cmd0 As SqlServerCe.SqlCeCommand = connection.CreateCommand()
+            cmd0.Transaction = tr
             ' Deleting first keeps at most one Frsi row per structure. The insert below recreates
             ' it.
             cmd0.CommandText = "DELETE FROM Frsi WHERE idstruttura=" & idStruttura
@@ -218,6 +221,7 @@ Public Class CondizioniAlContorno
 
 
         Using cmd As SqlServerCe.SqlCeCommand = connection.CreateCommand()
+            cmd.Transaction = tr
             Dim sql As New StringBuilder()
             ' The column list and the value list below must stay in the same order: seven fields,
             ' the two season months, then five values per month from January to December.
@@ -291,6 +295,12 @@ Public Class CondizioniAlContorno
             cmd.ExecuteNonQuery()
 
         End Using
+        If Err.Number <> 0 Then
+            tr.Rollback()
+            connection.Close()
+            Return False
+        End If
+        tr.Commit()
         connection.Close()
 
         Return True
