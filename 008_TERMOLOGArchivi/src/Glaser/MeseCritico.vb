@@ -93,6 +93,7 @@ Namespace Glaser
         'Inserisce i valori per le classi di concentrazione
         Public Sub InserisciValoriClassiConcentrazione(ByVal Mese As Mesi, ByVal TemperaturaEsterna As Double, ByVal TemperaturaInterna As Double, ByVal UmiditaRelativaEsterna As Double)
             If Mese < Mesi.ottobre Or Mese > Mesi.aprile Then
+                Err.Raise(MeseCriticoError.MeseCriticoMeseNonValido, "MeseCritico::InserisciValoriClassiConcentrazione", My.Resources.Il_mese_deve_essere_compreso_t)
             End If
             If UmiditaRelativaEsterna < 0.0! Or UmiditaRelativaEsterna > 100.0! Then Err.Raise(MeseCriticoError.MeseCriticoParametroNonValido, "MeseCritico::InserisciValoriClassiConcentrazione", My.Resources.I_parametri_caratterizzanti_gr)
             Select Case Mese
@@ -257,6 +258,8 @@ Namespace Glaser
             ' -1 is the sentinel left by initialisation, because no TipologiaCalcolo member has
             ' that value.
             If Me.m_TipoCalcolo = CType(-1, TipologiaCalcolo) Then Err.Raise(MeseCriticoError.MeseCriticoTipoCalcoloNonInizializzato, "MeseCritico::CalcolaRisultati", My.Resources.E_necessario_impostare_il_tipo)
+            If (Me.m_TipoCalcolo = TipologiaCalcolo.RicambioAriaCostante Or Me.m_TipoCalcolo = TipologiaCalcolo.RicambioAriaVariabile) And _
+               (Me.ProduzioneVapore = -1 Or Me.VolumeInterno = -1) Then Err.Raise(MeseCriticoError.MeseCriticoParametroNonValido, "MeseCritico::CalcolaRisultati", My.Resources.I_parametri_caratterizzanti_gr0)
             'Calcola i risultati secondo il metodo prescelto
             Select Case Me.m_TipoCalcolo
                 Case TipologiaCalcolo.UmiditaRelativaCostante
@@ -337,8 +340,12 @@ Namespace Glaser
                 'Temperatura in °C
                 Me.m_TabellaValori(Indice, 7) = CalcolaTemperatura(Me.m_TabellaValori(Indice, 6))
                 'Rapporto gradiente termico
-                Me.m_TabellaValori(Indice, 9) = (Me.m_TabellaValori(Indice, 7) - Me.m_TabellaValori(Indice, 0)) / _
-                                                (Me.m_TabellaValori(Indice, 8) - Me.m_TabellaValori(Indice, 0))
+                If Me.m_TabellaValori(Indice, 8) - Me.m_TabellaValori(Indice, 0) = 0.0! Then
+                    Me.m_TabellaValori(Indice, 9) = 0.0!
+                Else
+                    Me.m_TabellaValori(Indice, 9) = (Me.m_TabellaValori(Indice, 7) - Me.m_TabellaValori(Indice, 0)) / _
+                                                    (Me.m_TabellaValori(Indice, 8) - Me.m_TabellaValori(Indice, 0))
+                End If
             Next Indice
         End Sub
         'Calcola il mese critico per impianti a ricambio d'aria variabile
@@ -364,8 +371,12 @@ Namespace Glaser
                 'Temperatura in °C
                 Me.m_TabellaValori(Indice, 7) = CalcolaTemperatura(Me.m_TabellaValori(Indice, 6))
                 'Rapporto gradiente termico
-                Me.m_TabellaValori(Indice, 9) = (Me.m_TabellaValori(Indice, 7) - Me.m_TabellaValori(Indice, 0)) / _
-                                                (Me.m_TabellaValori(Indice, 8) - Me.m_TabellaValori(Indice, 0))
+                If Me.m_TabellaValori(Indice, 8) - Me.m_TabellaValori(Indice, 0) = 0.0! Then
+                    Me.m_TabellaValori(Indice, 9) = 0.0!
+                Else
+                    Me.m_TabellaValori(Indice, 9) = (Me.m_TabellaValori(Indice, 7) - Me.m_TabellaValori(Indice, 0)) / _
+                                                    (Me.m_TabellaValori(Indice, 8) - Me.m_TabellaValori(Indice, 0))
+                End If
             Next Indice
         End Sub
         'Calcola la pressione di saturazione su di una superficie omogenea
