@@ -256,11 +256,12 @@ Public Class SandwichMateriali
         For i = 0 To m_NumeroStrati - 1
             NumeroNuoviStratisd(i, 0) = CalcolaNumeroNuoviStrati( _
                                         m_Sandwich(i, 0))
-            ' Column 1 holds the slice count minus the thickness in centimetres. It is 0 only when
+            ' Column 1 holds the part of the thickness in centimetres past the last whole
+            ' centimetre. It is 0 only when
             ' the thickness is a whole number of centimetres, and that selects the branch with
             ' equal slices.
-            NumeroNuoviStratisd(i, 1) = NumeroNuoviStratisd(i, 0) - _
-                                        m_Sandwich(i, 0) * 100
+            NumeroNuoviStratisd(i, 1) = CDbl(CDec(m_Sandwich(i, 0)) * 100) - _
+                                        System.Math.Floor(CDbl(CDec(m_Sandwich(i, 0)) * 100))
             NumeroTotaleNuoviStrati = NumeroTotaleNuoviStrati + _
                                       NumeroNuoviStratisd(i, 0)
         Next
@@ -269,13 +270,15 @@ Public Class SandwichMateriali
         'Inserimento dei dati prendendoli dal Sandwich originale nel sandwich temporaneo
         IndiceSandwichTemporaneo = 0
         For i = 0 To m_NumeroStrati - 1
-            ' A layer with one slice or none is copied unchanged, so its values keep the units
-            ' they were stored in.
+            ' A layer with one slice or none is copied as one row, with its thickness and
+            ' equivalent thickness turned into centimetres.
             If NumeroNuoviStratisd(i, 0) = 0 Or _
                NumeroNuoviStratisd(i, 0) = 1 Then
                 For j = 0 To 4
                     SandwichTemporaneo(IndiceSandwichTemporaneo, j) = m_Sandwich(i, j)
                 Next
+                SandwichTemporaneo(IndiceSandwichTemporaneo, 0) = m_Sandwich(i, 0) * 100
+                SandwichTemporaneo(IndiceSandwichTemporaneo, 3) = m_Sandwich(i, 3) * 100
                 IndiceSandwichTemporaneo = IndiceSandwichTemporaneo + 1
             Else
                 If NumeroNuoviStratisd(i, 1) = 0 Then
@@ -341,8 +344,8 @@ Public Class SandwichMateriali
 #Region " Funzioni private "
     ''' <summary>
     ''' Returns the number of slices of at most 1 cm for a thickness in metres. For example, 0.234 m
-    ''' is 23.4 cm, which rounds to 23, and the non-zero remainder adds one, giving 24. Math.Round
-    ''' rounds halves to even. The result is a Short, so a thickness above 327.67 m overflows.
+    ''' is 23.4 cm, which is cut down to 23, and the non-zero remainder adds one, giving 24. Math.Floor
+    ''' keeps only the whole centimetres. The result is a Short, so a thickness above 327.67 m overflows.
     ''' </summary>
     Private Shared Function CalcolaNumeroNuoviStrati(ByVal Spessore As Double) As Short
         'Dichiarazione delle variabili
@@ -350,9 +353,9 @@ Public Class SandwichMateriali
         Dim SpessoreInteroRiempito As Short
         Dim PortioneRimanenteDaRiempire As Double
 
-        SpessoreInteroCM = Spessore * 100
+        SpessoreInteroCM = CDbl(CDec(Spessore) * 100)
         SpessoreInteroRiempito = _
-                    CInt(CLng(System.Math.Round(SpessoreInteroCM)) \ 1)
+                    CInt(CLng(System.Math.Floor(SpessoreInteroCM)) \ 1)
         PortioneRimanenteDaRiempire = SpessoreInteroCM - SpessoreInteroRiempito
         If PortioneRimanenteDaRiempire <> 0 Then
             SpessoreInteroRiempito = SpessoreInteroRiempito + 1
