@@ -177,7 +177,7 @@ Public Class VerificaGlaser
         'Semplice ricerca del minimo deltaP interstiziale, se maggiore di zero.
         For Mese As Integer = 1 To 12                  ' Per tutti i mesi
             For Strato As Int16 = 1 To pStruttura.Materiali.Count     ' Per tutti gli strati
-                Dpm = (pPressioneSat(Mese - 1, 1) - pPressioneVap(Mese - 1, 1))
+                Dpm = (pPressioneSat(Mese - 1, Strato) - pPressioneVap(Mese - 1, Strato))
                 ' And binds tighter than Or, so the first pass (Mese 1, Strato 1) always stores
                 ' Dpm, even when it is zero or negative. After that only a positive value below
                 ' the stored one replaces it, so a stored value of zero or less is never replaced.
@@ -227,7 +227,7 @@ Public Class VerificaGlaser
         End With
         With pCc.DatiMesiVerifica.Item(i_MeseMassimo)
             TiMeseMax = .Ti
-            PressioneSatTiMeseMax = CalcolaPressioneSaturazioneDaTemperatura(TeMeseMax) * pCc.DatiMesiVerifica.Item(i_MeseMassimo).Fii / 100
+            PressioneSatTiMeseMax = CalcolaPressioneSaturazioneDaTemperatura(pCc.DatiMesiVerifica.Item(i_MeseMassimo).Ti) * pCc.DatiMesiVerifica.Item(i_MeseMassimo).Fii / 100
             TeMeseMax_o = TeMeseMax
             PressioneSatTeMeseMax = CalcolaPressioneSaturazioneDaTemperatura(TeMeseMax) * pCc.DatiMesiVerifica.Item(i_MeseMassimo).Fie / 100
         End With
