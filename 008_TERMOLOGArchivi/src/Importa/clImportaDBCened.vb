@@ -21,14 +21,14 @@ Namespace Importa
         Public listaAnagrafiche As New List(Of anagraficaDBCENED)
 
         ''' <summary>
-        ''' Returns False only when the file does not exist or unpacking reports failure. On success
-        ''' the lists are filled as a side effect.
+        ''' Returns False when the file does not exist, unpacking reports failure or an error is
+        ''' raised. On success the lists are filled as a side effect.
         ''' </summary>
         Public Function importaDBCened(ByVal nomeFile As String) As Boolean
 
-            ' Because of On Error Resume Next, any exception skips only the failing statement. The
-            ' function can return True even if reading failed partway through.
-            On Error Resume Next
+            ' Any exception raised here jumps to Errore and the function returns False. Errors
+            ' inside leggiStrutture are handled there.
+            On Error GoTo Errore
 
             If Not File.Exists(nomeFile) Then Return False
 
@@ -49,6 +49,9 @@ Namespace Importa
             Else
                 Return False
             End If
+
+Errore:
+            Return False
 
         End Function
 
@@ -84,7 +87,7 @@ Namespace Importa
                         ' A record that spans several physical lines is joined until a line ends
                         ' with a quote. ReadLine drops the line break, so the pieces are joined
                         ' with no separator between them.
-                        While sLine.EndsWith("""") = False
+                        While sLine.EndsWith("""") = False AndAlso oReader.Peek <> -1
                             sLine += oReader.ReadLine()
                         End While
                         ' Quotes are removed and every ", " becomes ";" before splitting. Commas
@@ -133,7 +136,7 @@ Namespace Importa
                     If num = 0 Then
                         num = 1
                     Else
-                        While sLine.EndsWith("""") = False
+                        While sLine.EndsWith("""") = False AndAlso oReader.Peek <> -1
                             sLine += oReader.ReadLine()
                         End While
                         sLine = sLine.Replace("""", "")
@@ -165,7 +168,7 @@ Namespace Importa
                     If num = 0 Then
                         num = 1
                     Else
-                        While sLine.EndsWith("""") = False
+                        While sLine.EndsWith("""") = False AndAlso oReader.Peek <> -1
                             sLine += oReader.ReadLine()
                         End While
                         sLine = sLine.Replace("""", "")
@@ -294,7 +297,7 @@ Namespace Importa
                     If num = 0 Then
                         num = 1
                     Else
-                        While sLine.EndsWith("""") = False
+                        While sLine.EndsWith("""") = False AndAlso oReader.Peek <> -1
                             sLine += oReader.ReadLine()
                         End While
                         sLine = sLine.Replace("""", "")
@@ -334,7 +337,7 @@ Namespace Importa
                     If num = 0 Then
                         num = 1
                     Else
-                        While sLine.EndsWith("""") = False
+                        While sLine.EndsWith("""") = False AndAlso oReader.Peek <> -1
                             sLine += oReader.ReadLine()
                         End While
                         sLine = sLine.Replace("""", "")
