@@ -149,9 +149,8 @@ Public Class LimitiENormative
                 nomeFile = nomeFile.Substring("Limiti90.".Length, nomeFile.LastIndexOf(".") - "Limiti90.".Length)
                 Dim isUtente As Boolean = True
                 For Each nomeNormativoDefault As String In LimitiENormative.NOMI_XML_SoloLimitiNormative(E_QUALI_LIMITI.Limiti_90)
-                    ' This comparison is case-sensitive, so only an exact-case built-in name is
-                    ' excluded.
-                    If nomeFile = nomeNormativoDefault Then
+                    ' This comparison ignores case, so a built-in name in any case is excluded.
+                    If nomeFile.ToLower = nomeNormativoDefault.ToLower Then
                         isUtente = False
                         Exit For
                     End If
