@@ -113,7 +113,7 @@ Public Class Notifica
         On Error Resume Next
         ' The match ignores case, and "Esercitazione pratica" maps to Seminario. Any text
         ' starting with "pubb" is Pubblicità, and any other text becomes News.
-        Select Case s.ToLower
+        Select Case s.Split("|"c)(0).ToLower
             Case "Focus".ToLower
                 Return E_COSA.Focus
             Case "Webinar".ToLower
@@ -608,8 +608,12 @@ Public Class Notifica
         If i Is Nothing Then Return Nothing
         ' The thumbnail is sized to the built-in event icon, so downloaded pictures match the
         ' resource images.
-        i = Immagini.CaricaImmagineThumb(i, New Rectangle(0, 0, My.Resources.alert_eventi.Width, My.Resources.alert_eventi.Height))
-        Return i
+        Dim r = My.Resources.alert_eventi
+        Dim t As Image = i
+        t = Immagini.CaricaImmagineThumb(i, New Rectangle(0, 0, r.Width, r.Height))
+        r.Dispose()
+        If t IsNot i Then i.Dispose()
+        Return t
     End Function
 
     ''' <summary>
