@@ -278,6 +278,9 @@ Namespace PontiTermici
             xw.WriteEndElement()
             xw.Close()
             sw.Close()
+            Dim errSalva As Exception = Err.GetException()
+            On Error GoTo 0
+            If errSalva IsNot Nothing Then Throw errSalva
         End Sub
         Public Sub ReadXml(reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
             On Error Resume Next
@@ -1078,7 +1081,7 @@ findIt:
         Public Sub SpostaSegmentoDiMisura(id As Integer)
             On Error Resume Next
             Dim SMO = SegmentiDiMisura(id)
-            Dim vv As New Vector2D(SMO.PuntoB.y - SMO.PuntoA.y, SMO.PuntoB.x - SMO.PuntoA.x)
+            Dim vv As New Vector2D(-(SMO.PuntoB.y - SMO.PuntoA.y), SMO.PuntoB.x - SMO.PuntoA.x)
             vv.Normalize()
             Dim xmin, xmax, ymin, ymax As Double
             getBoundingBox(xmin, xmax, ymin, ymax)
@@ -1118,7 +1121,7 @@ findIt:
         Public Sub SpostaSegmentoDiMisura(id As Integer, pCliccato As Point2D)
             On Error Resume Next
             Dim SMO = SegmentiDiMisura(id)
-            Dim vv As New Vector2D(SMO.PuntoB.y - SMO.PuntoA.y, SMO.PuntoB.x - SMO.PuntoA.x)
+            Dim vv As New Vector2D(-(SMO.PuntoB.y - SMO.PuntoA.y), SMO.PuntoB.x - SMO.PuntoA.x)
             vv.Normalize()
 
             Dim delta As Double
