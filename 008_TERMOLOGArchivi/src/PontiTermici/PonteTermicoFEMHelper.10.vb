@@ -67,8 +67,8 @@ Namespace PontiTermici
 
             If Not interno Then
                 parete.Materiali.Reverse()
-                Dim matScambio As Elementi.Materiale = matEst.Clone
-                matEst = matInt.Clone
+                Dim matScambio As Elementi.Materiale = If(matEst IsNot Nothing, matEst.Clone, Nothing)
+                matEst = If(matInt IsNot Nothing, matInt.Clone, Nothing)
                 matInt = matScambio
             End If
 
@@ -673,38 +673,40 @@ Namespace PontiTermici
                         hy -= spessoreIsolamento
                     Next
 
-                    'isolamento materiali superiori in spessore
-                    sovraspessore = parete.Spessore - (SbrisolleEstradosso + SpessoreIntradosso)
-                    parete.Spezza(sovraspessore)
-                    materialiEstradosso = parete.SottoStrutturaDopo(sovraspessore)
+                    If (Liso2 - Liso1) > 0 Then
+                        'isolamento materiali superiori in spessore
+                        sovraspessore = parete.Spessore - (SbrisolleEstradosso + SpessoreIntradosso)
+                        parete.Spezza(sovraspessore)
+                        materialiEstradosso = parete.SottoStrutturaDopo(sovraspessore)
 
-                    sovraspessore = parete.Spessore - (SbrisolleEstradosso + SpessoreIntradosso + SpessoreEstradosso)
-                    parete.Spezza(sovraspessore)
-                    materialiIntradosso = parete.SottoStrutturaPrima(sovraspessore)
+                        sovraspessore = parete.Spessore - (SbrisolleEstradosso + SpessoreIntradosso + SpessoreEstradosso)
+                        parete.Spezza(sovraspessore)
+                        materialiIntradosso = parete.SottoStrutturaPrima(sovraspessore)
 
-                    materiali.Clear()
-                    materiali.AddRange(materialiIntradosso)
-                    materiali.Add(matIso2)
-                    materiali.AddRange(materialiEstradosso)
+                        materiali.Clear()
+                        materiali.AddRange(materialiIntradosso)
+                        materiali.Add(matIso2)
+                        materiali.AddRange(materialiEstradosso)
 
-                    hy = (SpessoreIntradosso + SpessoreEstradosso + SbrisolleEstradosso) / mille
-                    lx += Liso1
-                    For i As Integer = (materiali.Count - 1) To 0 Step -1
-                        If materiali(i).Tipo = TipoMateriale.IntoncoFresco Then Continue For
-                        pol = New PonteTermicoFEM_Poligono
-                        spessoreIsolamento = materiali(i).Spessore / mille
-                        pol.AggiungiRettangolo(lx, hy, Liso2 - Liso1, -spessoreIsolamento)
-                        pol.Materiale = materiali(i).Clone()
-                        If materiali(i).GUID = GIsoIntradosso Or materiali(i).GUID = GIsoEstradosso Then
-                            pol.Nome = "Isolamento pilastro"
-                        Else
-                            pol.Nome = parete.Nome
-                        End If
-                        pol.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
-                        pt.Poligoni.Add(pol)
+                        hy = (SpessoreIntradosso + SpessoreEstradosso + SbrisolleEstradosso) / mille
+                        lx += Liso1
+                        For i As Integer = (materiali.Count - 1) To 0 Step -1
+                            If materiali(i).Tipo = TipoMateriale.IntoncoFresco Then Continue For
+                            pol = New PonteTermicoFEM_Poligono
+                            spessoreIsolamento = materiali(i).Spessore / mille
+                            pol.AggiungiRettangolo(lx, hy, Liso2 - Liso1, -spessoreIsolamento)
+                            pol.Materiale = materiali(i).Clone()
+                            If materiali(i).GUID = GIsoIntradosso Or materiali(i).GUID = GIsoEstradosso Then
+                                pol.Nome = "Isolamento pilastro"
+                            Else
+                                pol.Nome = parete.Nome
+                            End If
+                            pol.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
+                            pt.Poligoni.Add(pol)
 
-                        hy -= spessoreIsolamento
-                    Next
+                            hy -= spessoreIsolamento
+                        Next
+                    End If
                 End If
             ElseIf Liso1 > 0 And Liso2 = 0 Then
                 'isolamento Lato pilastro con scalino
@@ -793,7 +795,7 @@ Namespace PontiTermici
                 pol.Nome = parete.Nome
                 pol.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
                 pt.Poligoni.Add(pol)
-                If ditteruraPoligoni > 1 Then
+                If ditteruraPoligoni > 0.01 Then
                     gMin = Math.Min(gMin, ditteruraPoligoni)
                 End If
                 gMax = Math.Max(gMax, ditteruraPoligoni)
@@ -921,7 +923,7 @@ Namespace PontiTermici
             lx = -(SpessoreIntradosso + SpessoreEstradosso + SbrisolleEstradosso) / mille + parete.Spessore / mille
             hy = -HPil - SbrisolleIntradosso / mille
             qcc.PuntoA = New PonteTermicoFEM_Punto(lx, hy)
-            hy = -HPil - SbrisolleIntradosso / mille - Math.Max(Liso2, Liso1) - dLL
+            hy = -HPil - Math.Max(Liso2, Liso1) - dLL
             qcc.PuntoB = New PonteTermicoFEM_Punto(lx, hy)
             pt.CondizioniAlContorno.Add(qcc)
 

@@ -314,8 +314,8 @@ Partial Public Class PonteTermicoFEMHelper
 
             ponte.Poligoni.Add(pol)
 
-            ' Only layers thicker than 1 m count towards L_int. L_ext tracks the thickest layer.
-            If HS > (1) Then L_int = Math.Min(L_int, HS)
+            ' Only layers thicker than 1 cm count towards L_int. L_ext tracks the thickest layer.
+            If HS > 0.01 Then L_int = Math.Min(L_int, HS)
             L_ext = Math.Max(L_ext, HS)
 
         Next

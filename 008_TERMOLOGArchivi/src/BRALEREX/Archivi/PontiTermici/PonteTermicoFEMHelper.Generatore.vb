@@ -131,9 +131,9 @@ Namespace Global.TERMOLOG.Archivi.PontiTermici
       poli.AggiungiRettangolo(x, y, s, -lunPareteEsterna)
       x += s
       pf.Poligoni.Add(poli)
-      ' smaxEst only takes layers thicker than 1 m. slatEst tracks the thickest layer of either
+      ' smaxEst only takes layers thicker than 1 cm. slatEst tracks the thickest layer of either
       ' wall.
-      If s > 1 Then smaxEst = Math.Min(smaxEst, s)
+      If s > 0.01 Then smaxEst = Math.Min(smaxEst, s)
       slatEst = Math.Max(slatEst, s)
     Next
     'x è pari allo spessore della parete
@@ -182,7 +182,7 @@ Namespace Global.TERMOLOG.Archivi.PontiTermici
         poli.AggiungiRettangolo(x, y, lunPareteInterna + sg, -s)
         y -= s
         pf.Poligoni.Add(poli)
-        If s > 1 Then smaxEst = Math.Min(smaxEst, s)
+        If s > 0.01 Then smaxEst = Math.Min(smaxEst, s)
         slatEst = Math.Max(slatEst, s)
       Next
 
@@ -342,7 +342,7 @@ Namespace Global.TERMOLOG.Archivi.PontiTermici
       AddQuotaH(pf, RsiPar, 0, yQ, sE, yQ)
       AddQuotaH(pf, RsiPar, sE, yQ, sE + lunPareteInterna, yQ)
 
-      ' If no layer is over 1 m, the mesh size comes from the wall thickness. For example, sE 0.30
+      ' If no layer is over 1 cm, the mesh size comes from the wall thickness. For example, sE 0.30
       ' gives 0.015 and a maximum area of 0.015² × 10 = 0.00225.
       If smaxEst = Double.MaxValue Then smaxEst = sE / ventiMetri
       ' If the chosen size equals the thickest layer, it is cut tenfold.

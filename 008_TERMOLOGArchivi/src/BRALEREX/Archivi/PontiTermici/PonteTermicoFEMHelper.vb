@@ -160,7 +160,7 @@ Partial Public Class PonteTermicoFEMHelper
             spInt = spInt
             poligono.AggiungiRettangolo(xInizio, yInizio, sp, spInt)
             pSchema.Poligoni.Add(poligono)
-            If spInt > 1 Then areaMaxMeshA = Math.Min(areaMaxMeshA, spInt)
+            If spInt > 0.01 Then areaMaxMeshA = Math.Min(areaMaxMeshA, spInt)
             areaMaxMeshB = Math.Max(areaMaxMeshB, spInt)
             yInizio += spInt
             pA.y = yInizio
@@ -234,7 +234,7 @@ Partial Public Class PonteTermicoFEMHelper
                     ' sill's depth.
                     yInizio += Math.Max(matSoglia.Spessore, matSogliaEsterna.Spessore) / 1000
             End Select
-            If spSoglia > 1 Then areaMaxMeshA = Math.Min(areaMaxMeshA, spSoglia)
+            If spSoglia > 0.01 Then areaMaxMeshA = Math.Min(areaMaxMeshA, spSoglia)
             areaMaxMeshB = Math.Max(areaMaxMeshB, spSoglia)
         End If
 
