@@ -275,11 +275,13 @@ Namespace PontiTermici
 
             Dim controlli_fatti As New List(Of String)
             Dim campione As Double = 0.00000001
-            For i As Integer = 0 To ponte.Poligoni.Count - 1
+            Dim i As Integer = -1
+            Do While i < ponte.Poligoni.Count - 1
+                i += 1
                 ponte.Poligoni(i).getbaricentro(baricentro)
                 ' A polygon whose getbaricentro output is 0 is treated as zero-area. It is never
                 ' used as the first polygon of a pair.
-                If baricentro = 0 Then Continue For
+                If baricentro = 0 Then Continue Do
                 pi1 = ponte.Poligoni(i).getPoligono(False, False, 4)
                 pr1.Clear()
                 pr1.Add(pi1)
@@ -344,6 +346,9 @@ Namespace PontiTermici
                                 Next
                                 ' Polygon i has been replaced, so comparing it further stops. Only
                                 ' the inner loop is left; the outer loop goes on.
+                                polinuovi.Clear()
+                                poli_soprapposti.Clear()
+                                i -= If(j < i, 2, 1)
                                 Exit For
 
                             End If
@@ -354,7 +359,7 @@ Namespace PontiTermici
 
                 Next
 
-            Next
+            Loop
 
 
             ' Pieces with zero area produced by the split are dropped.
