@@ -34,6 +34,7 @@ Namespace PontiTermici
             Next
             Dim nTriangoli As Integer
             Dim areaMinima As Double = Double.MaxValue
+            Dim areaMinimaGlobale As Double = Double.MaxValue
             Dim distanzaMinima As Double
             Dim area1 As Double
             Dim areaSuggerita As Double
@@ -137,6 +138,7 @@ Namespace PontiTermici
                     Continue For
                 End If
 
+                areaMinimaGlobale = Min(areaMinimaGlobale, areaMinima)
                 If areaMinima < 0.002 Then
                     ' The text after the pipe carries the layer index and a numeric code (1, 3, 4,
                     ' 5, 7, 8). The same format is used throughout, so keep it when adding
@@ -231,11 +233,11 @@ Namespace PontiTermici
                 errori.AddRange(erroriLinee.ToArray)
             End If
             If ponte.AreaMaxMesh <= 0 Then
-                If areaMinima <> Double.MaxValue Then
+                If areaMinimaGlobale <> Double.MaxValue Then
                     ' This runs only when the mesh area is not positive. It uses ten times the
-                    ' square of that shortest edge; for example, a 0.01 m edge gives 10 × 0.0001 =
+                    ' square of the shortest edge over all layers; for example, a 0.01 m edge gives 10 × 0.0001 =
                     ' 0.001 m².
-                    ponte.AreaMaxMesh = 10 * areaMinima ^ 2
+                    ponte.AreaMaxMesh = 10 * areaMinimaGlobale ^ 2
                 End If
             End If
         End Function
@@ -290,14 +292,15 @@ Namespace PontiTermici
                 ' coordinate lying exactly on the centre is therefore excluded from both passes.
                 If lx(i) >= pc Then Exit For
                 ' A coordinate is kept only if it lies at least lcutoff from the previously
-                ' visited one, not the previously kept one. With 0, 0.05, 0.12 and a cutoff of
-                ' 0.1, only 0 survives.
+                ' kept one. With 0, 0.05, 0.12 and a cutoff of
+                ' 0.1, 0 and 0.12 survive.
                 If fatto And Abs(xprec - lx(i)) >= lcutoff Then
                     xPtiQuotaClone.Add(lx(i), lx(i))
+                    xprec = lx(i)
                 ElseIf Not fatto Then
                     xPtiQuotaClone.Add(lx(i), lx(i))
+                    xprec = lx(i)
                 End If
-                xprec = lx(i)
                 fatto = True
             Next
             fatto = False
@@ -305,10 +308,11 @@ Namespace PontiTermici
                 If lx(i) <= pc Then Exit For
                 If fatto And Abs(xprec - lx(i)) >= lcutoff Then
                     xPtiQuotaClone.Add(lx(i), lx(i))
+                    xprec = lx(i)
                 ElseIf Not fatto Then
                     xPtiQuotaClone.Add(lx(i), lx(i))
+                    xprec = lx(i)
                 End If
-                xprec = lx(i)
                 fatto = True
             Next
 
@@ -317,10 +321,11 @@ Namespace PontiTermici
                 If ly(i) >= pc Then Exit For
                 If fatto And Abs(yprec - ly(i)) >= lcutoff Then
                     yPtiQuotaClone.Add(ly(i), ly(i))
+                    yprec = ly(i)
                 ElseIf Not fatto Then
                     yPtiQuotaClone.Add(ly(i), ly(i))
+                    yprec = ly(i)
                 End If
-                yprec = ly(i)
                 fatto = True
             Next
             fatto = False
@@ -328,10 +333,11 @@ Namespace PontiTermici
                 If ly(i) <= pc Then Exit For
                 If fatto And Abs(yprec - ly(i)) >= lcutoff Then
                     yPtiQuotaClone.Add(ly(i), ly(i))
+                    yprec = ly(i)
                 ElseIf Not fatto Then
                     yPtiQuotaClone.Add(ly(i), ly(i))
+                    yprec = ly(i)
                 End If
-                yprec = ly(i)
                 fatto = True
             Next
             xPtiQuota = xPtiQuotaClone
