@@ -85,10 +85,10 @@ Namespace PontiTermici
                 poligono.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
 
                 ponte.Poligoni.Add(poligono)
-                ' Only layers thicker than 1 m update the smallest thickness. Thinner layers leave
-                ' spessoreMenoPiccolo at MaxValue, which the fallback after the boundary
+                ' Only layers thicker than 1 cm update the smallest thickness. Without
+                ' one, spessoreMenoPiccolo stays at MaxValue, which the fallback after the boundary
                 ' conditions catches.
-                If spessore > 1 Then
+                If spessore > 0.01 Then
                     spessoreMenoPiccolo = Min(spessoreMenoPiccolo, spessore)
                 End If
                 spessoreMaggiore = Max(spessoreMaggiore, spessore)
@@ -123,7 +123,7 @@ Namespace PontiTermici
                 poligono.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
 
                 ponte.Poligoni.Add(poligono)
-                If spessore > 1 Then
+                If spessore > 0.01 Then
                     spessoreMenoPiccolo = Min(spessoreMenoPiccolo, spessore)
                 End If
                 spessoreMaggiore = Max(spessoreMaggiore, spessore)
@@ -247,7 +247,7 @@ Namespace PontiTermici
 
             ponte.CondizioniAlContorno.Add(cc)
 
-            ' With no layer over 1 m, or no usable layer at all, the smallest size falls back to
+            ' With no layer over 1 cm, the smallest size falls back to
             ' roof thickness / 20. For example 0.3 m gives 0.015 m, and then AreaMaxMesh = 0.015²
             ' × 10 = 0.00225. If the smallest size equals the thickest layer, it is cut by ten.
             If spessoreMenoPiccolo = Double.MaxValue Then
