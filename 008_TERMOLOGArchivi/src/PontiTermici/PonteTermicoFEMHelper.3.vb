@@ -143,13 +143,13 @@ Partial Public Class PonteTermicoFEMHelper
             For iMul As Integer = pareteSopra.Materiali.Count - 1 To 0 Step -1
 
                 ' Layers go from last to first, left to right from x = 0, so the last material
-                ' touches x = 0. Lmin only takes layers thicker than 1 m. Otherwise it keeps
+                ' touches x = 0. Lmin only takes layers thicker than 1 cm. Otherwise it keeps
                 ' MaxValue and falls back to a value derived from the wall thickness.
                 p = New PonteTermicoFEM_Poligono(pareteSopra.Nome, DirectCast(pareteSopra.Materiali(iMul).Clone, Materiale), E_ORIGINE_POLIGONO.WIZARD)
                 _spessore = pareteSopra.Materiali(iMul).Spessore / mille
                 p.AggiungiRettangolo(posX, hMurales, _spessore, -lunPareteSup)
                 x.Poligoni.Add(p)
-                If _spessore > 1 Then Lmin = Math.Min(Lmin, _spessore)
+                If _spessore > 0.01 Then Lmin = Math.Min(Lmin, _spessore)
                 spessoreMax = Math.Max(spessoreMax, _spessore)
                 posX += _spessore
             Next
@@ -167,7 +167,7 @@ Partial Public Class PonteTermicoFEMHelper
             _spessore = pareteSotto.Materiali(iMul).Spessore / mille
             p.AggiungiRettangolo(posX, hMurales, _spessore, -spessoreSolaio)
             x.Poligoni.Add(p)
-            If _spessore > 1 Then Lmin = Math.Min(Lmin, _spessore)
+            If _spessore > 0.01 Then Lmin = Math.Min(Lmin, _spessore)
             spessoreMax = Math.Max(spessoreMax, _spessore)
             posX += _spessore
 
@@ -232,7 +232,7 @@ Partial Public Class PonteTermicoFEMHelper
             _spessore = solaio.Materiali(iMul).Spessore / mille
             p.AggiungiRettangolo(posX, hMurales, lunSolaio, -_spessore)
             x.Poligoni.Add(p)
-            If _spessore > 1 Then Lmin = Math.Min(Lmin, _spessore)
+            If _spessore > 0.01 Then Lmin = Math.Min(Lmin, _spessore)
             spessoreMax = Math.Max(spessoreMax, _spessore)
             hMurales -= _spessore
         Next
@@ -252,7 +252,7 @@ Partial Public Class PonteTermicoFEMHelper
                 p.AggiungiRettangolo(posX, hMurales, lunBalcone, -_spessore)
                 x.Poligoni.Add(p)
                 hMurales -= _spessore
-                If _spessore > 1 Then Lmin = Math.Min(Lmin, _spessore)
+                If _spessore > 0.01 Then Lmin = Math.Min(Lmin, _spessore)
                 spessoreMax = Math.Max(spessoreMax, _spessore)
 
             Next
@@ -269,7 +269,7 @@ Partial Public Class PonteTermicoFEMHelper
         ' Trave con strato interno esposto
         If ltrave > 0 Then
 
-            Dim pTrave As New PonteTermicoFEM_Poligono("trave", DirectCast(matTrave.Clone(), Materiale), E_ORIGINE_POLIGONO.WIZARD)
+            Dim pTrave As New PonteTermicoFEM_Poligono("trave", If(matTrave Is Nothing, New Materiale, DirectCast(matTrave.Clone(), Materiale)), E_ORIGINE_POLIGONO.WIZARD)
             ' The beam's right edge is at spessoreErba - compenetrazione, where the slab starts,
             ' and it extends ltrave toward the outside.
             posX = spessoreErba - ltrave - compenetrazione
@@ -448,8 +448,8 @@ Partial Public Class PonteTermicoFEMHelper
             AddQuotaV(x, temp, xQuota, -lunPareteSup - spessBalcone, xQuota, 0.0)
         End If
 
-        AddQuotaV(x, temp, xQuota, -lunPareteSup - spessoreSolaio, xQuota, -lunPareteSup - spessBalcone)
-        AddQuotaV(x, temp, xQuota, -lunPareteSup - spessBalcone - spessoreSolaio - bMurSuperiore, xQuota, -lunPareteSup - spessBalcone)
+        AddQuotaV(x, temp, xQuota, -lunPareteSup - spessBalcone - spessoreSolaio, xQuota, -lunPareteSup - spessBalcone)
+        AddQuotaV(x, temp, xQuota, -lunPareteSup - spessBalcone - spessoreSolaio - bMurSuperiore, xQuota, -lunPareteSup - spessBalcone - spessoreSolaio)
 
         'Altro x
         xQuota = -c - Math.Max(spessoreParete, spessoreErba) / 2
