@@ -98,7 +98,7 @@ Namespace PontiTermici
             Lsol = pareteSotto.Spessore / mille
             Hsol = solaio.Spessore / mille
 
-            ' miglun stays at Double.MaxValue when no layer exceeds 1 m, and that case is handled
+            ' miglun stays at Double.MaxValue when no layer exceeds 1 cm, and that case is handled
             ' before the mesh area is set.
             miglun = Double.MaxValue
             mxlun = 0
@@ -122,7 +122,7 @@ Namespace PontiTermici
                 P1.AggiungiRettangolo(xADS, yADS, Hmuro, -lunPareteSup)
                 ptf.Poligoni.Add(P1)
 
-                If Hmuro > 1 Then miglun = Math.Min(miglun, Hmuro)
+                If Hmuro > 0.01 Then miglun = Math.Min(miglun, Hmuro)
                 mxlun = Math.Max(mxlun, Hmuro)
                 xADS = xADS + Hmuro
             Next
@@ -139,7 +139,7 @@ Namespace PontiTermici
                 P1.AggiungiRettangolo(xADS, yADS, Hmuro, -Hsol)
                 ptf.Poligoni.Add(P1)
 
-                If Hmuro > 1 Then miglun = Math.Min(miglun, Hmuro)
+                If Hmuro > 0.01 Then miglun = Math.Min(miglun, Hmuro)
                 mxlun = Math.Max(mxlun, Hmuro)
                 xADS = xADS + Hmuro
             Next
@@ -195,18 +195,18 @@ Namespace PontiTermici
                 P1.AggiungiRettangolo(xADS, yADS, lunSolaio, -Hmuro)
                 ptf.Poligoni.Add(P1)
 
-                If Hmuro > 1 Then miglun = Math.Min(miglun, Hmuro)
+                If Hmuro > 0.01 Then miglun = Math.Min(miglun, Hmuro)
                 mxlun = Math.Max(mxlun, Hmuro)
 
                 yADS = yADS - Hmuro
             Next
 
-            ' matTrave is cloned here without a check, so ltrave > 0 needs a non-Nothing matTrave.
+            ' Without matTrave the beam gets an empty material, as the beam block above does.
             ' ltrave and strave are used without dividing by mille, so they must already be in
             ' metres.
             If ltrave > 0 Then
                 ' rettangolo trave: c'è il materiale "caso speciale" nella condizione, lo prendo
-                P1 = New PonteTermicoFEM_Poligono("trave", CType(matTrave.Clone, Materiale), PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD)
+                P1 = New PonteTermicoFEM_Poligono("trave", If(matTrave Is Nothing, New Materiale, CType(matTrave.Clone, Materiale)), PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD)
 
                 xADS = Lpar - ltrave - deltaSolaio
                 yADS = -lunPareteSup - Hstratitra
@@ -240,7 +240,7 @@ Namespace PontiTermici
                     ' segmento esterno znr
                     misura = New PonteTermicoFEM_SegmentoDiMisura(E_TIPO_SEGMENTO_MISURA.ESTERNO, E_POSIZIONE.Znr)
                     misura.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(0, -(lunPareteSup + Hsol), "A"))
-                    misura.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(Lsol + lunSolaio - deltaSolaio, -(lunPareteSup + Hsol), "B"))
+                    misura.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(Lpar + lunSolaio - deltaSolaio, -(lunPareteSup + Hsol), "B"))
                     misura.CreaPuntiMisuraU(Lsol + (lunSolaio / 2), Hsol, 0.2)
                     ptf.SegmentiDiMisura.Add(misura)
 
@@ -253,7 +253,7 @@ Namespace PontiTermici
                     ' segmento znr interno
                     misura = New PonteTermicoFEM_SegmentoDiMisura(E_TIPO_SEGMENTO_MISURA.INTERNO, E_POSIZIONE.Znr)
                     misura.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(Lsol, -(lunPareteSup + Hsol), "A"))
-                    misura.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(Lsol + lunSolaio - deltaSolaio, -(lunPareteSup + Hsol), "B"))
+                    misura.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(Lpar + lunSolaio - deltaSolaio, -(lunPareteSup + Hsol), "B"))
                     misura.CreaPuntiMisuraU(lunSolaio / 2, Hsol, 0.2)
                     ptf.SegmentiDiMisura.Add(misura)
                 Else
@@ -338,7 +338,7 @@ Namespace PontiTermici
             PCO = New PonteTermicoFEM_CondizioneAlContorno(Tint, RsiOrizzontale, _nomeFlussoHTint, E_POSIZIONE.Interno, E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
             PCO.PuntoA = New PonteTermicoFEM_Punto(Lsol, -(LpersuINT + Hsol))
             PCO.PuntoB = New PonteTermicoFEM_Punto(Lsol, -(LpersuINT + LpersuINT) - Hsol)
-            PCO.DirezioneFlusso = E_DIREZIONE_FLUSSO.ASCENDENTE
+            PCO.DirezioneFlusso = E_DIREZIONE_FLUSSO.ORIZZONTALE
             ptf.CondizioniAlContorno.Add(PCO)
 
             ' condizione verso interno, direzione verticale flusso ascendente
@@ -348,7 +348,7 @@ Namespace PontiTermici
             ' condition. Example: Lsol 0.25, Lpar 0.3, lunSolaio 1.1, delta 0.1 gives 1.35 - 0.05
             ' = 1.3.
             PCO.PuntoB = New PonteTermicoFEM_Punto(Lsol + lunSolaio - (Lsol - Lpar + deltaSolaio), -LpersuINT - Hsol)
-            PCO.DirezioneFlusso = E_DIREZIONE_FLUSSO.ORIZZONTALE
+            PCO.DirezioneFlusso = E_DIREZIONE_FLUSSO.ASCENDENTE
             ptf.CondizioniAlContorno.Add(PCO)
 
             ' The indices follow the Add order above: 0 is the outside face, 1 and 2 the inside
@@ -383,7 +383,7 @@ Namespace PontiTermici
             yADS = -xSESTO
             AddQuotaV(ptf, ncale, yADS, -lunPareteSup, yADS, 0)
             AddQuotaV(ptf, ncale, yADS, -lunPareteSup - Hsol, yADS, -lunPareteSup)
-            AddQuotaV(ptf, ncale, yADS, -lunPareteSup - Hsol - LpersuINT, yADS, -lunPareteSup)
+            AddQuotaV(ptf, ncale, yADS, -lunPareteSup - Hsol - LpersuINT, yADS, -lunPareteSup - Hsol)
 
             yADS = -xSESTO - (Lpar / 2)
             If ltrave > 0 Then
@@ -401,7 +401,7 @@ Namespace PontiTermici
             ' compilo l'area massima mesh
             If miglun = Double.MaxValue Then miglun = Lpar / ventiMetri
 
-            ' Mesh size comes only from layers thicker than 1 m. If none exists, a twentieth of
+            ' Mesh size comes only from layers thicker than 1 cm. If none exists, a twentieth of
             ' the upper wall thickness is used. If the thinnest such layer is also the thickest, a
             ' tenth of it is used. Example: no thick layer and Lpar 0.4 gives miglun 0.02 and
             ' AreaMaxMesh 0.004.
