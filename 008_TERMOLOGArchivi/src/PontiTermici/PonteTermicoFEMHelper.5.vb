@@ -116,9 +116,9 @@ Namespace PontiTermici
                 daArriva = pareteSopra.Materiali.Item(i).Spessore / mille
                 poligono.AggiungiRettangolo(daMin, dbArriva, daArriva, -lunPareteSup)
                 ponte.Poligoni.Add(poligono)
-                ' Only layers thicker than 1 m can lower smMin. daMax tracks the thickest layer
+                ' Only layers thicker than 1 cm can lower smMin. daMax tracks the thickest layer
                 ' seen, and both feed the mesh size.
-                If daArriva > 1.0 Then smMin = Min(smMin, daArriva)
+                If daArriva > 0.01 Then smMin = Min(smMin, daArriva)
                 daMax = Max(daMax, daArriva)
                 daMin += daArriva
             Next
@@ -135,7 +135,7 @@ Namespace PontiTermici
                 daArriva = pareteSopra.Materiali.Item(i).Spessore / mille
                 poligono.AggiungiRettangolo(daMin, dbArriva, daArriva, -hs)
                 ponte.Poligoni.Add(poligono)
-                If daArriva > 1.0 Then smMin = Min(smMin, daArriva)
+                If daArriva > 0.01 Then smMin = Min(smMin, daArriva)
                 daMax = Max(daMax, daArriva)
                 daMin += daArriva
             Next
@@ -199,7 +199,7 @@ Namespace PontiTermici
                 daArriva = solaio.Materiali.Item(i).Spessore / mille
                 poligono.AggiungiRettangolo(daMin, dbArriva, lunSolaio, -daArriva)
                 ponte.Poligoni.Add(poligono)
-                If daArriva > 1.0 Then smMin = Min(smMin, daArriva)
+                If daArriva > 0.01 Then smMin = Min(smMin, daArriva)
                 daMax = Max(daMax, daArriva)
                 dbArriva -= daArriva
             Next
@@ -215,7 +215,7 @@ Namespace PontiTermici
                 poligono.AggiungiRettangolo(daMin, dbArriva, lunBalcone, -daArriva)
                 ponte.Poligoni.Add(poligono)
                 dbArriva -= daArriva
-                If daArriva > 1.0 Then smMin = Min(smMin, daArriva)
+                If daArriva > 0.01 Then smMin = Min(smMin, daArriva)
                 daMax = Max(daMax, daArriva)
             Next
 
@@ -223,7 +223,7 @@ Namespace PontiTermici
 
             If ltrave > 0.0 Then
                 ' introduce lo sfalsamento
-                Dim poligonoTrave = New PonteTermicoFEM_Poligono("trave", matTrave.Clone, PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD)
+                Dim poligonoTrave = New PonteTermicoFEM_Poligono("trave", If(matTrave Is Nothing, New Materiale, matTrave.Clone), PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD)
                 ' The beam's right edge sits where the slab starts, at lati_SP_SS - deltaSolaio,
                 ' and the beam extends ltrave toward the exterior.
                 daMin = lati_SP_SS - ltrave - deltaSolaio
@@ -362,7 +362,7 @@ Namespace PontiTermici
 
             CAC = New PonteTermicoFEM_CondizioneAlContorno(Test, 0.04, _nomeFlussoHTest, E_POSIZIONE.Esterno, E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
             CAC.PuntoA = New PonteTermicoFEM_Punto(0.0, -sstrato - strAll - sB)
-            CAC.PuntoB = New PonteTermicoFEM_Punto(0.0, -sstrato - sstrato - strAll - hs)
+            CAC.PuntoB = New PonteTermicoFEM_Punto(0.0, -sstrato - sstrato - hs)
             CAC.DirezioneFlusso = E_DIREZIONE_FLUSSO.ORIZZONTALE
             ponte.CondizioniAlContorno.Add(CAC)
 
@@ -428,7 +428,7 @@ Namespace PontiTermici
             ' have y2 above y1, so their labels fall to the left.
             AddQuotaV(ponte, RsiAscendente, xq, -lunPareteSup, xq, 0.0)
             AddQuotaV(ponte, RsiAscendente, xq, -lunPareteSup - hs, xq, -lunPareteSup)
-            AddQuotaV(ponte, RsiAscendente, xq, -lunPareteSup - hs - sstrato, xq, -lunPareteSup)   ' spessore della parete
+            AddQuotaV(ponte, RsiAscendente, xq, -lunPareteSup - hs - sstrato, xq, -lunPareteSup - hs)   ' spessore della parete
             ' The balcony thickness gets its own dimension only when it differs from the slab
             ' thickness by more than 1 cm. It is set half a wall thickness further out so it does
             ' not sit on the other dimensions.
@@ -443,7 +443,7 @@ Namespace PontiTermici
             AddQuotaH(ponte, RsiAscendente, 0.0, yq, hp, yq)
             AddQuotaH(ponte, RsiAscendente, hp, yq, hp + lunSolaio, yq)
 
-            ' With no layer over 1 m, the mesh size falls back to a twentieth of the upper wall
+            ' With no layer over 1 cm, the mesh size falls back to a twentieth of the upper wall
             ' thickness. A 0.3 m wall gives 0.015, so AreaMaxMesh = 0.015² × 10 = 0.00225. When
             ' the only candidate equals the thickest layer, it is divided by 10: a single 1.2 m
             ' layer gives 0.12 and an area of 0.144.
@@ -531,7 +531,7 @@ Namespace PontiTermici
 
             ' Each next layer starts da*dy further along x and da*dx lower in y. dx = 0, dy = 1
             ' stacks layers rightward, and dx = 1, dy = 0 stacks them downward. smMin and smMax
-            ' accumulate across calls, and only layers over 1 m lower smMin.
+            ' accumulate across calls, and only layers over 1 cm lower smMin.
             For i As Integer = parete.Materiali.Count - 1 To 0 Step -1
                 poligono = New PonteTermicoFEM_Poligono(parete.Nome, parete.Materiali(i).Clone(), PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD)
                 da = parete.Materiali(i).Spessore / mille
@@ -541,7 +541,7 @@ Namespace PontiTermici
                 ' the step between layers follows only dx and dy.
                 If angolo <> 0 Then RuotaPoligono(poligono, x, y, angolo)
                 ponte.Poligoni.Add(poligono)
-                If da > 1.0 Then smMin = Min(smMin, da)
+                If da > 0.01 Then smMin = Min(smMin, da)
                 smMax = Max(smMax, da)
                 x += da * dy
                 y -= da * dx
@@ -578,7 +578,7 @@ Namespace PontiTermici
                 poligono.AggiungiRettangolo(x, y, lunghezza, -da)
                 If angolo <> 0 Then RuotaPoligono(poligono, x, y, angolo)
                 ponte.Poligoni.Add(poligono)
-                If da > 1.0 Then smMin = Min(smMin, da)
+                If da > 0.01 Then smMin = Min(smMin, da)
                 smMax = Max(smMax, da)
                 x += da * dy
                 y -= da * dx
