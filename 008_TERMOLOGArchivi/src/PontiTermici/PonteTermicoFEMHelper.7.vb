@@ -253,54 +253,51 @@ Partial Public Class PonteTermicoFEMHelper
         C.Muffa = True
         ponte.CondizioniAlContorno.Add(C)
 
-        If pareteVsEsterno.Id = 0 Then
-        Else
+        ' One wall alone stands at x = 0 up to Larif. With both, the exterior wall starts at
+        ' s3Terreno - s2Terreno and reaches Larif above the ground, and the inner faces line up at
+        ' s3Terreno.
+        Dim xEsterno As Double = 0
+        Dim xInterno As Double = s3Terreno
+        Dim yCima As Double = Larif
+        If pareteVsEsterno.Id <> 0 Then
             If paretevsTerra.Id = 0 Then
-                'solo 2 rsi correlati,emisi-distrib
-                C = New PonteTermicoFEM_CondizioneAlContorno(Test, 0.04, _nomeFlussoHTest, E_POSIZIONE.Esterno,
-                                                              E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
-                C.PuntoA = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, hterreno - H)
-                C.PuntoB = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, Larif)
-                ponte.CondizioniAlContorno.Add(C)
-
-                C = New PonteTermicoFEM_CondizioneAlContorno(Test, 0.04, _nomeFlussoHTest, E_POSIZIONE.Esterno,
-                                                             E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
-                C.PuntoA = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, hterreno - H)
-                C.PuntoB = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, Larif)
-                ponte.CondizioniAlContorno.Add(C)
+                xInterno = s2Terreno
             Else
-                C = New PonteTermicoFEM_CondizioneAlContorno(Test, 0.04, _nomeFlussoHTest, E_POSIZIONE.Esterno,
-                                                             E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
-                C.PuntoA = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, hterreno - H)
-                C.PuntoB = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, hterreno - H + Larif)
-                ponte.CondizioniAlContorno.Add(C)
-
-                ' The outer ground surface runs from the wall face out to x1 with the downward
-                ' surface resistance.
-                C = New PonteTermicoFEM_CondizioneAlContorno(Test, RsiDiscendente, _nomeFlussoHTest, E_POSIZIONE.Esterno,
-                                                             E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
-                C.PuntoA = New PonteTermicoFEM_Punto(s3Terreno - s2Terreno, hterreno - H)
-                C.PuntoB = New PonteTermicoFEM_Punto(x1, hterreno - H)
-                ponte.CondizioniAlContorno.Add(C)
-
-                ' The interior wall face starts at the floor top, so the part of the wall below
-                ' the floor gets no interior condition.
-                C = New PonteTermicoFEM_CondizioneAlContorno(Tint, RsiOrizzontale, _nomeFlussoHTest, E_POSIZIONE.Interno,
-                                                             E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
-                C.PuntoA = New PonteTermicoFEM_Punto(s3Terreno, deltaf + s3Fondazione)
-                C.PuntoB = New PonteTermicoFEM_Punto(s3Terreno, hterreno - H + Larif)
-                ponte.CondizioniAlContorno.Add(C)
-
-                ' The floor top takes the downward-flow resistance and runs to the model's right
-                ' edge.
-                C = New PonteTermicoFEM_CondizioneAlContorno(Tint, RsiDiscendente,
-                                                             "Temperatura interna: direzione verticale del flusso",
-                                                             E_POSIZIONE.Interno, E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
-                C.PuntoA = New PonteTermicoFEM_Punto(s3Terreno, deltaf + s3Fondazione)
-                C.PuntoB = New PonteTermicoFEM_Punto(x2, deltaf + s3Fondazione)
-                ponte.CondizioniAlContorno.Add(C)
+                xEsterno = s3Terreno - s2Terreno
+                yCima = hterreno - H + Larif
             End If
         End If
+
+        C = New PonteTermicoFEM_CondizioneAlContorno(Test, 0.04, _nomeFlussoHTest, E_POSIZIONE.Esterno,
+                                                     E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
+        C.PuntoA = New PonteTermicoFEM_Punto(xEsterno, hterreno - H)
+        C.PuntoB = New PonteTermicoFEM_Punto(xEsterno, yCima)
+        ponte.CondizioniAlContorno.Add(C)
+
+        ' The outer ground surface runs from the wall face out to x1 with the exterior surface
+        ' resistance.
+        C = New PonteTermicoFEM_CondizioneAlContorno(Test, 0.04, _nomeFlussoHTest, E_POSIZIONE.Esterno,
+                                                     E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
+        C.PuntoA = New PonteTermicoFEM_Punto(xEsterno, hterreno - H)
+        C.PuntoB = New PonteTermicoFEM_Punto(x1, hterreno - H)
+        ponte.CondizioniAlContorno.Add(C)
+
+        ' The interior wall face starts at the floor top, so the part of the wall below
+        ' the floor gets no interior condition.
+        C = New PonteTermicoFEM_CondizioneAlContorno(Tint, RsiOrizzontale, _nomeFlussoHTest, E_POSIZIONE.Interno,
+                                                     E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
+        C.PuntoA = New PonteTermicoFEM_Punto(xInterno, deltaf + s3Fondazione)
+        C.PuntoB = New PonteTermicoFEM_Punto(xInterno, yCima)
+        ponte.CondizioniAlContorno.Add(C)
+
+        ' The floor top takes the downward-flow resistance and runs to the model's right
+        ' edge.
+        C = New PonteTermicoFEM_CondizioneAlContorno(Tint, RsiDiscendente,
+                                                     "Temperatura interna: direzione verticale del flusso",
+                                                     E_POSIZIONE.Interno, E_TIPO_CONDIZIONE_AL_CONTORNO.TEMPERATURA)
+        C.PuntoA = New PonteTermicoFEM_Punto(xInterno, deltaf + s3Fondazione)
+        C.PuntoB = New PonteTermicoFEM_Punto(x2, deltaf + s3Fondazione)
+        ponte.CondizioniAlContorno.Add(C)
 
         '««««««««««««««««««««««««««««« ORA I SEGMENTI DI MISURA
 
@@ -445,6 +442,7 @@ Partial Public Class PonteTermicoFEMHelper
         Dim compresso As Boolean = TERMOLOG.Strumenti.Zip.Comprimi(_folderScambioRipristino, "*.*", nomefile, False, "", Nothing, False)
         IO.Directory.Delete(_folderScambioRipristino, True)
 
+        result = compresso AndAlso Err.Number = 0
         Return result
 
     End Function
@@ -494,7 +492,7 @@ Partial Public Class PonteTermicoFEMHelper
         Dim L_mensola As Double = m * 3
         ' The arm is three times the wall thickness, at least 1 m, otherwise rounded to the
         ' nearest 0.1 m. For m = 0.42 this gives 1.26 and then 1.3, and adding m gives 1.72.
-        If L_mensola < 1 Then L_mensola = 1 Else L_mensola = s * CType(0.5 + L_mensola / s, Integer)
+        If L_mensola < 1 Then L_mensola = 1 Else L_mensola = s * CType(L_mensola / s, Integer)
 
         L_mensola += m
 
@@ -533,7 +531,7 @@ Partial Public Class PonteTermicoFEMHelper
                 pntx.Poligoni.Add(poligono)
 
                 'ma materiali interni che possono "deformare" l'area mesh della muratura
-                If ess > 1 Then
+                If ess > 0.01 Then
                     area_min = Math.Min(area_min, ess)
                 End If
                 area_max = Math.Max(area_max, ess)
