@@ -120,7 +120,7 @@ Namespace PontiTermici
                 ponte.Poligoni.Add(poligono)
 
                 ' Setto il dx minimo e massimo
-                If spessore > 1 Then _Min = Math.Min(_Min, spessore)
+                If spessore > 0.01 Then _Min = Math.Min(_Min, spessore)
                 _Max = Math.Max(_Max, spessore)
 
             Next
@@ -159,7 +159,7 @@ Namespace PontiTermici
                 ponte.Poligoni.Add(poligono)
 
                 ' Setto il dx minimo e massimo
-                If spessore > 1 Then _Min = Math.Min(_Min, spessore)
+                If spessore > 0.01 Then _Min = Math.Min(_Min, spessore)
                 _Max = Math.Max(_Max, spessore)
 
                 ' S_L collects the height of the strips above L and is used for the ends of the
@@ -190,7 +190,7 @@ Namespace PontiTermici
                 ponte.Poligoni.Add(poligono)
 
                 ' Setto il dx minimo e massimo
-                If spessore > 1 Then _Min = Math.Min(_Min, spessore)
+                If spessore > 0.01 Then _Min = Math.Min(_Min, spessore)
                 _Max = Math.Max(_Max, spessore)
 
                 S_L += spessore
@@ -222,7 +222,7 @@ Namespace PontiTermici
                 ponte.Poligoni.Add(poligono)
 
                 ' Setto il dx minimo e massimo
-                If spessore > 1 Then _Min = Math.Min(_Min, spessore)
+                If spessore > 0.01 Then _Min = Math.Min(_Min, spessore)
                 _Max = Math.Max(_Max, spessore)
 
                 S_L += spessore
@@ -294,7 +294,7 @@ Namespace PontiTermici
             ponte.Poligoni.Add(poligono)
 
             ' Setto il dx minimo e massimo
-            If spessore > 1 Then _Min = Math.Min(_Min, spessore)
+            If spessore > 0.01 Then _Min = Math.Min(_Min, spessore)
             _Max = Math.Max(_Max, spessore)
 
             y0 += spessore
@@ -340,7 +340,7 @@ Namespace PontiTermici
                 ponte.Poligoni.Add(poligono)
 
                 ' Setto il dx minimo e massimo
-                If spessore > 1 Then _Min = Math.Min(_Min, spessore)
+                If spessore > 0.01 Then _Min = Math.Min(_Min, spessore)
                 _Max = Math.Max(_Max, spessore)
 
             Next
@@ -779,6 +779,7 @@ Namespace PontiTermici
             ' instead.
             If xPil + LPil > minXparetina OrElse yPilS - HPil < maxYparetina Then
                 ponte = Crea_AngoloInternoConPilastro(yPil, interno, parete, LPil, HPil, matPil, matIso1, matIso2, isolatoEsterno, Liso1, Liso2, matInt, matEst, Test, Tint)
+                If Not interno Then parete.Materiali.Reverse()
                 Return ponte
             End If
 
