@@ -134,9 +134,9 @@ Namespace PontiTermici
 				P.Origine = E_ORIGINE_POLIGONO.WIZARD
 
 				ponteTermico.Poligoni.Add(P)
-				' Thicknesses are in metres here, so only layers over 1 m feed smin, while smax
+				' Thicknesses are in metres here, so only layers over 1 cm feed smin, while smax
 				' takes every layer.
-				If s > 1 Then smin = Math.Min(smin, s)
+				If s > 0.01 Then smin = Math.Min(smin, s)
 				smax = Math.Max(smax, s)
 			Next
 
@@ -204,7 +204,7 @@ Namespace PontiTermici
 
 				ponteTermico.Poligoni.Add(P)
 
-				If s > 1 Then smin = Math.Min(smin, s)
+				If s > 0.01 Then smin = Math.Min(smin, s)
 				smax = Math.Max(smax, s)
 			Next
 
@@ -273,7 +273,7 @@ Namespace PontiTermici
 			xR = L2 + spess
 			PonteTermicoFEMHelper.AddQuotaV(ponteTermico, RsiQuota, xR, yR, xR, yR - t2)
 
-			' With no layer over 1 m, smin falls back to t1 / 20, and equal smin and smax are cut
+			' With no layer over 1 cm, smin falls back to t1 / 20, and equal smin and smax are cut
 			' by ten. For example, t1 = 0.3 gives smin 0.015 and AreaMaxMesh 0.015² × 10 =
 			' 0.00225.
 			If smin = Double.MaxValue Then
@@ -506,7 +506,7 @@ Namespace PontiTermici
 				ponteTermico.Poligoni.Add(P)
 
 				' Only wall 2 layers feed the mesh size here.
-				If sA > 1 Then smin = Math.Min(smin, sA)
+				If sA > 0.01 Then smin = Math.Min(smin, sA)
 				smax = Math.Max(smax, sA)
 			Next
 
@@ -637,10 +637,10 @@ Namespace PontiTermici
 			Dim condizioniInterne As New List(Of PonteTermicoFEM_CondizioneAlContorno)
 			Dim condizioniEsterne As New List(Of PonteTermicoFEM_CondizioneAlContorno)
 			'sono vettori contenenti le T e le Rs massime e minime che verranno poi cappate per avere sempre le più sfavorevoli! 
-			Dim tmin_e As Double
+			Dim tmin_e As Double = -100.0
 			' tmax_i ends as the lowest interior temperature, never above 100, and tmin_e as the
-			' highest exterior temperature, never below 0. With 20 inside and −5 outside, former
-			' exterior edges get 20 and former interior edges get 0.
+			' highest exterior temperature, never below -100. With 20 inside and −5 outside, former
+			' exterior edges get 20 and former interior edges get −5.
 			Dim tmax_i As Double = 100.0
 			Dim rsimin_e As Double
 			' Each side takes the largest surface resistance found on it: 0.13 from the interior
