@@ -330,6 +330,8 @@ Partial Public Class PonteTermicoFEMHelper
 
                                     secondoPoligono = 0
                                     Continue Do
+                                Else
+                                    Continue Do
                                 End If
 
                             End If
@@ -338,7 +340,7 @@ Partial Public Class PonteTermicoFEMHelper
                 End If
             End If
             secondoPoligono += 1
-        Loop While secondoPoligono < ponte.Poligoni.Count - 1
+        Loop While secondoPoligono < ponte.Poligoni.Count
         ' The result is always False. Callers see changes only through ponte.Poligoni.
         Return False
     End Function
