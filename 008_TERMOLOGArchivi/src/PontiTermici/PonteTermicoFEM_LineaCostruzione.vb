@@ -116,7 +116,7 @@ Namespace PontiTermici
                 GUID = reader.GetAttribute("GUID")
                 Testo = reader.GetAttribute("Nome")
                 SoloTesto = reader.GetAttribute("SoloTesto")
-                HFont = Val(reader.GetAttribute("HFont"))
+                If reader.GetAttribute("HFont") IsNot Nothing Then HFont = Val(reader.GetAttribute("HFont"))
 
                 ' Files without an "A" attribute get an angle of 0.
                 If reader.MoveToAttribute("A") Then
@@ -125,7 +125,7 @@ Namespace PontiTermici
                     Angolo = 0
                 End If
 
-                Colore = Color.FromArgb(reader.GetAttribute("Colore"))
+                If reader.GetAttribute("Colore") IsNot Nothing Then Colore = Color.FromArgb(reader.GetAttribute("Colore"))
 
                 ' All attributes must be read before this call, because it moves the reader past
                 ' the start tag.
