@@ -176,9 +176,9 @@ Namespace PontiTermici
                 If nele < 5 Then nele = 10
                 L = L / nele
 
-                ' This adds the edge's start vertex and then points L/nele apart, nele-1 points in
+                ' This adds the edge's start vertex and then points L/nele apart, nele points in
                 ' all. The end vertex comes in as the start of the next edge.
-                For j = 0 To nele - 2
+                For j = 0 To nele - 1
                     lista.Add(New PonteTermicoFEM_Punto(x1, y1))
                     x1 = x1 + vx * L
                     y1 = y1 + vy * L
@@ -673,7 +673,7 @@ Namespace PontiTermici
 
             On Error Resume Next
 
-            ' area0 is read before the loop below reuses the passed polygon's storage.
+            ' area0 is read from the passed polygon before simplification.
             Dim area0 As Double = Math.Abs(poligono.GetArea)
 
             Dim ListaIntero As New List(Of ClipperLib.IntPoint)
@@ -693,15 +693,15 @@ Namespace PontiTermici
 
             For k As Integer = 0 To newPath.Count - 1
 
-                poligono.Clear()
+                Dim poligonoK As New WW.Math.Geometry.Polygon2D
 
                 For r As Integer = 0 To newPath(k).Count - 1
-                    poligono.Add(New WW.Math.Point2D(newPath(k)(r).X, newPath(k)(r).Y))
+                    poligonoK.Add(New WW.Math.Point2D(newPath(k)(r).X, newPath(k)(r).Y))
                 Next
 
-                If maxarea < Math.Abs(poligono.GetArea) Then
-                    maxarea = Math.Abs(poligono.GetArea)
-                    poligonoNew = poligono
+                If maxarea < Math.Abs(poligonoK.GetArea) Then
+                    maxarea = Math.Abs(poligonoK.GetArea)
+                    poligonoNew = poligonoK
                 End If
 
             Next
