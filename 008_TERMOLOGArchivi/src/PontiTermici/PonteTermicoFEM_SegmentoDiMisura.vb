@@ -22,7 +22,7 @@ Public Class PonteTermicoFEM_SegmentoDiMisura
     <Category("Calcolo")> _
     <Description("Indica se i valori di calcolo U ed L sono interni o esterni")> _
     <Browsable(True)> _
-    Public Tipo As E_TIPO_SEGMENTO_MISURA
+    Public Property Tipo As E_TIPO_SEGMENTO_MISURA
     <Browsable(False)> Public Property GUID As String
     <Browsable(True)> _
     <Description("Nome del segmento di calcolo")> _
@@ -74,7 +74,8 @@ Public Class PonteTermicoFEM_SegmentoDiMisura
             On Error Resume Next
 
             'controllo che la pendenza sia vicina a zero
-            Dim dx As Double = Math.Abs(Me.LineaDiCalcolo.Punti(0).y - Me.LineaDiCalcolo.Punti(1).y)
+            Dim dx As Double = Double.NaN
+            dx = Math.Abs(Me.LineaDiCalcolo.Punti(0).y - Me.LineaDiCalcolo.Punti(1).y)
 
             Return dx < 0.001
 
@@ -90,7 +91,8 @@ Public Class PonteTermicoFEM_SegmentoDiMisura
             On Error Resume Next
 
             'controllo che la pendenza sia vicina a zero  
-            Dim dx As Double = Math.Abs(Me.LineaDiCalcolo.Punti(0).x - Me.LineaDiCalcolo.Punti(1).x)
+            Dim dx As Double = Double.NaN
+            dx = Math.Abs(Me.LineaDiCalcolo.Punti(0).x - Me.LineaDiCalcolo.Punti(1).x)
 
             Return dx < 0.001
 
@@ -135,6 +137,9 @@ Public Class PonteTermicoFEM_SegmentoDiMisura
     ''' point.
     ''' </summary>
     Public Sub CreaPuntiMisuraU(ByVal DistanzaDaA As Double, ByVal Lunghezza As Double, Optional ByVal delta As Double = 0.2)
+
+        'verifica che la polilinea abbia almeno due vertici
+        Dim secondoVertice As Object = Me.LineaDiCalcolo.Punti(1)
 
         'errore numerico
         On Error Resume Next
