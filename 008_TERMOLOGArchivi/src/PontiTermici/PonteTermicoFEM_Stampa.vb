@@ -185,10 +185,9 @@ Namespace PontiTermici
             numVoci = ponte.Poligoni.Count - 1
             Dim tabb As Table = txText.Tables.GetItem
 
-            ' Data starts at row 2, under the header. With two polygons no row is added, so rows 2
-            ' and 3 must already exist in the template. With three or more, numVoci rows are
-            ' appended.
-            If numVoci > 1 Then tabb.Rows.Add(TableAddPosition.After, numVoci)
+            ' Data starts at row 2, under the header. The template has one data row, so with two
+            ' or more polygons numVoci rows are appended.
+            If numVoci > 0 Then tabb.Rows.Add(TableAddPosition.After, numVoci)
 
             nrigaC = 2
             For ii As Integer = 0 To numVoci
@@ -211,7 +210,7 @@ Namespace PontiTermici
             numVoci = ponte.CondizioniAlContorno.Count - 1
             Dim tabb As Table = txText.Tables.GetItem
 
-            If numVoci > 1 Then tabb.Rows.Add(TableAddPosition.After, numVoci)
+            If numVoci > 0 Then tabb.Rows.Add(TableAddPosition.After, numVoci)
 
             nrigaC = 2
             For ii As Integer = 0 To numVoci
