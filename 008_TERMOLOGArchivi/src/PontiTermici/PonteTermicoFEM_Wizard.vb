@@ -152,11 +152,11 @@ Public Class PonteTermicoFEM_Wizard
             PosIsolante2 = reader.GetAttribute("PosIsolante2")
             Fasciatura2 = reader.GetAttribute("Fasciatura2")
 
-            ' These four are assigned from the attribute text without Val, so the conversion
+            ' The two ids are assigned from the attribute text without Val, so the conversion
             ' happens when the text is assigned to the property.
-            LStratoEst = reader.GetAttribute("LStratoEst")
+            LStratoEst = Val(reader.GetAttribute("LStratoEst"))
             idMatStratoEst = reader.GetAttribute("idMatStratoEst")
-            LStratoInt = reader.GetAttribute("LStratoInt")
+            LStratoInt = Val(reader.GetAttribute("LStratoInt"))
             idMatStratoInt = reader.GetAttribute("idMatStratoInt")
 
             AngoloStrutturaPrincipale = Val(reader.GetAttribute("AngoloStrutturaPrincipale"))
