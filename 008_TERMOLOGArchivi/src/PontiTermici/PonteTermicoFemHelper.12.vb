@@ -112,8 +112,8 @@ Namespace PontiTermici
                 poli.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
                 pt.Poligoni.Add(poli)
 
-                ' Only layers thicker than 1 m can lower TroppoPiccolo.
-                If s > 1 Then TroppoPiccolo = Math.Min(TroppoPiccolo, s)
+                ' Only layers thicker than 1 cm can lower TroppoPiccolo.
+                If s > 0.01 Then TroppoPiccolo = Math.Min(TroppoPiccolo, s)
                 TroppoGrande = Math.Max(TroppoGrande, s)
             Next
             ' Polygons below this index are the wall layers.
@@ -196,7 +196,7 @@ Namespace PontiTermici
                 poli.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
                 pt.Poligoni.Add(poli)
 
-                If s > 1 Then TroppoPiccolo = Math.Min(TroppoPiccolo, s)
+                If s > 0.01 Then TroppoPiccolo = Math.Min(TroppoPiccolo, s)
                 TroppoGrande = Math.Max(TroppoGrande, s)
             Next
 
@@ -267,7 +267,7 @@ Namespace PontiTermici
                 For j As Integer = 0 To pt.Poligoni(i).Punti.Count - 1
                     For z As Integer = 0 To pt.Poligoni.Count - 1
                         If z = i Then Continue For
-                        Dim nome As String = z.ToString("000") & "-" & i.ToString("000")
+                        Dim nome As String = z.ToString("000") & "-" & i.ToString("000") & "-" & j.ToString("000")
                         If listaCorrezzioni.Contains(nome) Then Continue For
                         listaCorrezzioni.Add(nome)
 
@@ -424,7 +424,7 @@ Namespace PontiTermici
 
             'assegno le proprietà generali
             pt.Archetipo = E_ARCHETIPO_PONTE_TERMICO.Parete_con_copertura_inclinata
-            pt.Nome = "Parete con pavimento"
+            pt.Nome = "Parete con copertura inclinata"
             pt.IdStrutturaPrincipale = parete.Id
             pt.IdStrutturaSecondaria = copertura.Id
             pt.DirezionePeso = E_DIREZIONE_PESO.Y
