@@ -305,7 +305,7 @@ Partial Public Class PonteTermicoFEMHelper
 
             ponte.SegmentiDiMisura.Add(sgm)
 
-            sgm = New PonteTermicoFEM_SegmentoDiMisura(E_TIPO_SEGMENTO_MISURA.INTERNO, E_POSIZIONE.Esterno)
+            sgm = New PonteTermicoFEM_SegmentoDiMisura(E_TIPO_SEGMENTO_MISURA.INTERNO, E_POSIZIONE.Terreno)
             sgm.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(L - lMensola, 0, "B"))
             sgm.LineaDiCalcolo.Punti.Add(New PonteTermicoFEM_Punto(Hp, 0, "A"))
             sgm.CreaPuntiMisuraU(sgm.LineaDiCalcolo.GetL / 2, spP, 0.2)
