@@ -28,8 +28,6 @@ Partial Public Class PonteTermicoFEMHelper
     ' si controlla la sovrapposizione degli elementi inseriti sotto con quelli 
     ' già pre-esistenti
 
-    On Error Resume Next
-
     Dim Plg_Uno As New WW.Math.Geometry.Polygon2D
     ' aggiunta per gestione dei reciproci
     Dim PlgPreEsistente As List(Of WW.Math.Geometry.Polygon2D)
