@@ -157,7 +157,7 @@ Namespace PontiTermici
         Public Sub ReadXml(reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
             On Error Resume Next
             If reader.Name = "mese" Then
-                Me.Mese = Val(reader.GetAttribute("m"))
+                Me.Mese = reader.GetAttribute("m")
                 Me.Te = Val(reader.GetAttribute("Te"))
                 Me.Ti = Val(reader.GetAttribute("Ti"))
                 Me.Fie = Val(reader.GetAttribute("Fie"))
