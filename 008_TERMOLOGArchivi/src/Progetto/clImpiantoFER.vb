@@ -187,8 +187,8 @@ Public Class clImpiantoFER
         writer.WriteAttributeString("i1", Nome)
         ' Tipo is written as its underlying number, which ReadXml reads back with Val.
         writer.WriteAttributeString("i2", Tipo)
-        writer.WriteAttributeString("i3", Potenza)
-        writer.WriteAttributeString("i4", Superficie)
+        writer.WriteAttributeString("i3", XmlConvert.ToString(Potenza))
+        writer.WriteAttributeString("i4", XmlConvert.ToString(Superficie))
         writer.WriteAttributeString("x1", SezUrbana)
         writer.WriteAttributeString("x2", Foglio)
         writer.WriteAttributeString("x3", Particella)
