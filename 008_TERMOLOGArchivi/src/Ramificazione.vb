@@ -81,7 +81,7 @@ Public Class clIntervento
             Descrizione = reader.ReadElementString("Descrizione")
             ' Pairs with ToBinary in WriteXml, which keeps the DateTimeKind along with the
             ' ticks.
-            Data = Date.FromBinary(CLng(Val(reader.ReadElementString("Data"))))
+            Data = Date.FromBinary(Long.Parse(reader.ReadElementString("Data")))
             Anno = reader.ReadElementString("Anno")
 
             InterventoInvolucro = CType(CInt(reader.ReadElementString("InterventoInvolucro")), E_TIPO_INTERVENTO_INVOLUCRO)
