@@ -165,7 +165,6 @@ Namespace RetiGas
         ''' checked by element name, so files without them still load.
         ''' </summary>
         Public Sub ReadXml(reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
-            On Error Resume Next
 
             If reader.Name = "ReteGas" Then
                 reader.ReadStartElement("ReteGas")
@@ -214,7 +213,6 @@ Namespace RetiGas
         End Sub
 
         Public Sub WriteXml(writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            On Error Resume Next
             writer.WriteStartElement("ReteGas")
             ' These values are stored as UTC; ReadXml applies ToLocalTime when loading.
             writer.WriteElementString("DataCreazione", pDataCreazione.ToUniversalTime)
