@@ -32,20 +32,20 @@ Namespace Revisioni
                 Me.GUID = reader.ReadElementString("GUID")
                 Me.NomeFileDOC = reader.ReadElementString("NomeFileDOC")
                 ' This format must stay identical to the one in WriteXml. The seven "f" digits
-                ' keep every tick, so Data comes back unchanged after a save and load.
-                Me.Data = DateTime.ParseExact(reader.ReadElementString("Data"), "yyyy-MM-ddTHH:mm:ss.fffffff", CultureInfo.CurrentCulture)
+                ' keep every tick, so Data comes back unchanged after a save and load. Files
+                ' written before under a culture whose time separator is a dot carry dots there.
+                Me.Data = DateTime.ParseExact(reader.ReadElementString("Data"), {"yyyy-MM-ddTHH:mm:ss.fffffff", "yyyy-MM-ddTHH.mm.ss.fffffff"}, CultureInfo.InvariantCulture, DateTimeStyles.None)
                 Me.Autore = reader.ReadElementString("Autore")
 
                 reader.ReadEndElement()
             End If
         End Sub
         Public Sub WriteXml(writer As System.Xml.XmlWriter)
-            On Error Resume Next
             writer.WriteStartElement("Revisione")
 
             writer.WriteElementString("GUID", Me.GUID)
             writer.WriteElementString("NomeFileDOC", Me.NomeFileDOC)
-            writer.WriteElementString("Data", Me.Data.ToString("yyyy-MM-ddTHH:mm:ss.fffffff"))
+            writer.WriteElementString("Data", Me.Data.ToString("yyyy-MM-ddTHH:mm:ss.fffffff", CultureInfo.InvariantCulture))
             writer.WriteElementString("Autore", Me.Autore)
 
             writer.WriteEndElement()
@@ -68,7 +68,6 @@ Namespace Revisioni
         Inherits List(Of Archivi.Revisioni.clRevisione)
 
         Public Sub ReadXml(reader As System.Xml.XmlReader)
-            On Error Resume Next
             ' A fresh reader has no current node yet. Salva writes no XML declaration, so one Read
             ' lands on the root element.
             If reader.Name = "" Then reader.Read()
@@ -87,7 +86,6 @@ Namespace Revisioni
             End If
         End Sub
         Public Sub WriteXml(writer As System.Xml.XmlWriter)
-            On Error Resume Next
             writer.WriteStartElement("Revisioni")
             For i = 0 To Me.Count - 1
                 Me(i).WriteXml(writer)
@@ -110,14 +108,16 @@ Namespace Revisioni
             Archivio.Close()
         End Sub
         Public Sub Salva(cartella As String)
-            On Error Resume Next
             Dim Percorso = IO.Path.Combine(cartella, "revisioni.xml")
             ' StreamWriter replaces any existing file.
             Dim Archivio As New StreamWriter(Percorso)
-            Dim Writer As New System.Xml.XmlTextWriter(Archivio)
-            Me.WriteXml(Writer)
-            Writer.Close()
-            Archivio.Close()
+            Try
+                Dim Writer As New System.Xml.XmlTextWriter(Archivio)
+                Me.WriteXml(Writer)
+                Writer.Close()
+            Finally
+                Archivio.Close()
+            End Try
         End Sub
     End Class
 End Namespace
