@@ -147,8 +147,8 @@ Public Class Sfasamento_CC
 
 	''' <summary>
 	''' Maps the floored latitude to the two table latitudes that bracket it, in 2-degree steps from
-	''' 38 to 46. 36 to 37 use only 38, and 46 to 47 use only 46. Every other value gets the 44/46
-	''' pair.
+	''' 38 to 46. 36 to 37 use only 38, and 46 to 47 use only 46. Lower values use only 38 and
+	''' higher values use only 46.
 	''' </summary>
 	Private Shared Sub calcolaLatSupEInf(ByRef latS As Double, ByRef latI As Double)
 		' calcola la latitudine superiore e inferiore note quella inferiore
@@ -201,9 +201,13 @@ Public Class Sfasamento_CC
 				latS = 46.0
 				latI = 46.0
 
+			Case Is < 38.0
+				latS = 38.0
+				latI = 38.0
+
 			Case Else
 				latS = 46.0
-				latI = 44.0
+				latI = 46.0
 		End Select
 	End Sub
 
@@ -342,7 +346,7 @@ Public Class Sfasamento_CC
 		pIrradianza.Add(i)
 		i = New List(Of Double)(New Double() {9, 238, 621, 722, 473, 129, 123, 123, 123, 723, 38}) ' Latitudine 38
 		pIrradianza.Add(i)
-		i = New List(Of Double)(New Double() {10, 338, 587, 578, 316, 138, 138, 138, 141, 651, 38}) ' Latitudine 38
+		i = New List(Of Double)(New Double() {10, 338, 587, 578, 316, 138, 138, 138, 141, 851, 38}) ' Latitudine 38
 		pIrradianza.Add(i)
 		i = New List(Of Double)(New Double() {11, 404, 492, 382, 158, 147, 147, 147, 174, 931, 38}) ' Latitudine 38
 		pIrradianza.Add(i)
@@ -447,7 +451,7 @@ Public Class Sfasamento_CC
 		pIrradianza.Add(i)
 		i = New List(Of Double)(New Double() {16, 161, 103, 103, 103, 110, 549, 766, 620, 554, 44}) ' Latitudine 44
 		pIrradianza.Add(i)
-		i = New List(Of Double)(New Double() {17, 8, 79, 79, 79, 157, 601, 747, 499, 377, 44}) ' Latitudine 44
+		i = New List(Of Double)(New Double() {17, 85, 79, 79, 79, 157, 601, 747, 499, 377, 44}) ' Latitudine 44
 		pIrradianza.Add(i)
 		i = New List(Of Double)(New Double() {18, 48, 48, 48, 48, 191, 500, 546, 300, 188, 44}) ' Latitudine 44
 		pIrradianza.Add(i)
