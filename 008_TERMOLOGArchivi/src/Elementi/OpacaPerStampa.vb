@@ -1552,9 +1552,12 @@ Public Class OpacaPerStampa
                 Dim stx1 As String = ""
                 ' The time shift prints as hours and minutes. For example, 9.5 gives "9h 30'". A
                 ' fraction of 0.01 h or less prints hours only, so 9.004 gives "9h".
-                stx1 = Math.Floor(opaca.SfasamentoTemporale) & "h"
-                If Math.Abs(opaca.SfasamentoTemporale - Math.Floor(opaca.SfasamentoTemporale)) > 0.01 Then
-                    stx1 &= " " & Format((opaca.SfasamentoTemporale - Math.Floor(opaca.SfasamentoTemporale)) * 60, "00") & "'"
+                Dim ore As Double = Math.Floor(opaca.SfasamentoTemporale)
+                Dim minuti As Double = Math.Round((opaca.SfasamentoTemporale - ore) * 60, MidpointRounding.AwayFromZero)
+                If minuti >= 60 Then ore += 1
+                stx1 = ore & "h"
+                If Math.Abs(opaca.SfasamentoTemporale - Math.Floor(opaca.SfasamentoTemporale)) > 0.01 AndAlso minuti < 60 Then
+                    stx1 &= " " & Format(minuti, "00") & "'"
                 End If
                 sfasamentoTxt = stx1
             End If

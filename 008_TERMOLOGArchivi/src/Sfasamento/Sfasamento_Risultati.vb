@@ -100,9 +100,12 @@ Public Class Sfasamento_Risultati
     Public ReadOnly Property SfasamentoOre() As Object
         Get
             If p_Sfasamento = 0 Then Return "0h"
-            Dim r As String = System.Math.Floor(p_Sfasamento) & "h"
-            If System.Math.Abs(p_Sfasamento - System.Math.Floor(p_Sfasamento)) > 0.01 Then
-                r = r & " " & Format((p_Sfasamento - System.Math.Floor(p_Sfasamento)) * 60, "00") & "'"
+            Dim ore As Double = System.Math.Floor(p_Sfasamento)
+            Dim minuti As Double = System.Math.Round((p_Sfasamento - ore) * 60, System.MidpointRounding.AwayFromZero)
+            If minuti >= 60 Then ore += 1
+            Dim r As String = ore & "h"
+            If System.Math.Abs(p_Sfasamento - System.Math.Floor(p_Sfasamento)) > 0.01 AndAlso minuti < 60 Then
+                r = r & " " & Format(minuti, "00") & "'"
             End If
             Return r
         End Get
