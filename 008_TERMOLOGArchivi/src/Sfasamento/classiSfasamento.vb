@@ -426,13 +426,15 @@ Public Class Sfasamento_Calcolo
 
 	End Sub
 	''' <summary>
-	''' Wraps the hour only once, then interpolates linearly between consecutive hours, with 23
-	''' followed by 0. Example: -2.5 becomes 20.5, midway between hours 20 and 21. Values still
-	''' negative after wrapping return 0.
+	''' Wraps negative hours by whole days and hours above 23 only once, then interpolates linearly
+	''' between consecutive hours, with 23 followed by 0. Example: -2.5 becomes 21.5, midway
+	''' between hours 21 and 22.
 	''' </summary>
 	Private Function TOraSpecifica(Ora As Double) As Double
 		If (Ora < 0) Then
-			Ora = 23 - Math.Abs(Ora)
+			While Ora < 0
+				Ora += 24
+			End While
 		ElseIf (Ora > 23) Then
 			Ora = Math.Abs(Ora) - 23
 		End If
