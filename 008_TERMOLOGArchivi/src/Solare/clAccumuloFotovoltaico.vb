@@ -136,8 +136,10 @@ Namespace Solare
                 ' ReadStartElement first returns from the last attribute to the element. An empty
                 ' acc element is consumed whole; otherwise the end tag is read here only when it
                 ' is the next node.
+                reader.MoveToElement()
+                Dim vuoto As Boolean = reader.IsEmptyElement
                 reader.ReadStartElement()
-                If reader.NodeType = Xml.XmlNodeType.EndElement Then
+                If Not vuoto AndAlso reader.NodeType = Xml.XmlNodeType.EndElement Then
                     reader.ReadEndElement()
                 End If
 
