@@ -5,7 +5,7 @@ Imports WW.Math.Geometry
 Imports System.Xml.Serialization
 Imports System.Xml
 Namespace Solare
-Public Class clOstacoli
+<Serializable()> Public Class clOstacoli
     Implements ICloneable
 
     Public Overloads Function Clone() As Object Implements System.ICloneable.Clone
@@ -13,7 +13,7 @@ Public Class clOstacoli
         Dim formatter As New BinaryFormatter
         formatter.Serialize(stream, Me)
         stream.Seek(0, SeekOrigin.Begin)
-        Dim objectCopy As List(Of clOstacolo) = formatter.Deserialize(stream)
+        Dim objectCopy As clOstacoli = formatter.Deserialize(stream)
         stream.Close()
 
         Return objectCopy
@@ -26,7 +26,7 @@ Public Class clOstacoli
     ''' stops at the first node not named Ostacolo.
     ''' </summary>
     Public Sub ReadXml(ByVal reader As System.Xml.XmlReader)
-        On Error Resume Next
+        On Error GoTo 0
         reader.ReadStartElement("Ostacoli")
         Do While reader.Name = "Ostacolo"
             Dim z As New clOstacolo
@@ -97,7 +97,7 @@ Public Class clOstacoli
 
     End Function
     Public Sub salva(filename As String)
-        On Error Resume Next
+        On Error GoTo 0
         ' StreamWriter overwrites any existing file at this path.
         Dim writer As New StreamWriter(filename)
         Dim wXml As New XmlTextWriter(writer)
@@ -107,15 +107,17 @@ Public Class clOstacoli
         writer.Close()
     End Sub
     Public Sub carica(filename As String)
-        On Error Resume Next
         Dim writer As New StreamReader(filename)
         Dim wXml As New XmlTextReader(writer)
         ' Clearing the resolver stops the reader from fetching external DTDs or entities named in
         ' the file.
         wXml.XmlResolver = Nothing
-        ReadXml(wXml)
-        wXml.Close()
-        writer.Close()
+        Try
+            ReadXml(wXml)
+        Finally
+            wXml.Close()
+            writer.Close()
+        End Try
     End Sub
 End Class
 <Serializable()> Public Class clOstacolo
@@ -329,10 +331,11 @@ End Class
         Next
         writer.WriteEndElement()
         If Me.Edificio Then writer.WriteElementString("Edificio", Me.Edificio)
-        ' Only positive values are written, so a zero or negative value reads back as 0.
+        ' Larghezza, Altezza and Distanza are written only when positive, AngoloSud only when
+        ' non-zero; an omitted value reads back as 0.
         If Me.Larghezza > 0 Then writer.WriteElementString("Larghezza", Str(Me.Larghezza))
         If Me.Altezza > 0 Then writer.WriteElementString("Altezza", Str(Me.Altezza))
-        If Me.AngoloSud > 0 Then writer.WriteElementString("AngoloSud", Str(Me.AngoloSud))
+        If Me.AngoloSud <> 0 Then writer.WriteElementString("AngoloSud", Str(Me.AngoloSud))
         If Me.Distanza > 0 Then writer.WriteElementString("Distanza", Str(Me.Distanza))
 
 
