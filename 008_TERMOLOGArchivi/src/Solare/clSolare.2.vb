@@ -14,9 +14,12 @@ Partial Public Class clSolare
         Dim sr As New System.IO.StreamReader(p_pathSlrX)
         Dim xrTube As New System.Xml.XmlTextReader(sr)
 
-        ReadXml(xrTube)
-        xrTube.Close()
-        sr.Close()
+        Try
+            ReadXml(xrTube)
+        Finally
+            xrTube.Close()
+            sr.Close()
+        End Try
 
         ' The flag is set to True on every successful load. RecuperoDatiComune then reloads the
         ' climate data, but when the database path is empty or the file is missing it exits before
@@ -31,12 +34,14 @@ Partial Public Class clSolare
         On Error Resume Next
 
         Dim bOK As Boolean
+        Dim pathTemp As String = ""
         If p_pathSlrX = "" Then
             bOK = True
             ' With no path, the data go to a new temporary name with ".slrx" appended. The path is
-            ' reset to empty afterwards, so the object still reports no saved file. Errors while
-            ' writing are ignored.
-            p_pathSlrX = My.Computer.FileSystem.GetTempFileName & ".slrx"
+            ' reset to empty and the temporary files are removed afterwards, so the object still
+            ' reports no saved file. Errors while writing are ignored.
+            pathTemp = My.Computer.FileSystem.GetTempFileName
+            p_pathSlrX = pathTemp & ".slrx"
         End If
 
         Dim SW As New System.IO.StreamWriter(p_pathSlrX)
@@ -47,7 +52,11 @@ Partial Public Class clSolare
         xmlTXTtube.Close()
         SW.Close()
 
-        If bOK Then p_pathSlrX = ""
+        If bOK Then
+            System.IO.File.Delete(pathTemp)
+            System.IO.File.Delete(p_pathSlrX)
+            p_pathSlrX = ""
+        End If
     End Sub
 #End Region
     Public Shared Function RecuperaLatitudineComune(ByVal Comune As String, ByVal nomeDBPerComune As String) As Single
