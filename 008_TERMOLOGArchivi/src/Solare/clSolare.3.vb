@@ -487,6 +487,7 @@ Namespace Solare
                     e.Descrizione = My.Resources.Resources.Il_valore_di_uno_tra_i_paramet & MsgNotIsWhere & My.Resources.Resources._Il_metodo_F_CHART_potrebbe_no0
                     e.Suggerimento = TERMOLOG.Strumenti.clErrori11300.GetSuggerimento_FAQ(clErrori11300.E_SUGGERIMENTO.SUGG_SOLARE_10)
                     e.Grave = False
+                    Me.gestioneProblematiche.Add(e)
                 Else
                     MsgBox(My.Resources.Resources.Il_valore_di_uno_tra_i_paramet & MsgNotIsWhere & My.Resources.Resources._Il_metodo_F_CHART_potrebbe_no0 & vbCr & My.Resources.Resources.Per_scostamenti_minimi_i_risul, vbInformation, "Attenzione")
 
