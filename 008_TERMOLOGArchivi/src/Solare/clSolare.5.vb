@@ -321,9 +321,9 @@ Partial Public Class clSolare
         Next
 
         For i = 0 To 11
-            ' Every month uses the same element name with no month number, and zero months are
-            ' skipped, so the entries carry no month index of their own.
-            If p_TetaAmensile(i) <> 0 Then writer.WriteElementString("p_TetaAmensile", Str(p_TetaAmensile(i)).Trim)
+            ' Every month uses the same element name with no month number, so all twelve are
+            ' written, zeros included, and each entry's position gives its month.
+            writer.WriteElementString("p_TetaAmensile", Str(p_TetaAmensile(i)).Trim)
         Next
 
 
