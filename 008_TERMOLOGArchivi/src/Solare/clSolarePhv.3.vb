@@ -50,8 +50,9 @@ Namespace Solare
 
 
         Public Function Carica() As Boolean
-            ' An exception moves on to the next statement, so once the file exists the function
-            ' returns True, even if the read fails.
+            ' An exception moves on to the next statement. A file that cannot be opened, for
+            ' example a locked one, makes the function return False; errors inside ReadXml are
+            ' skipped there, as an element missing from the file is.
             On Error Resume Next
 
             Dim fi As New IO.FileInfo(p_pathPhvX)
@@ -61,6 +62,7 @@ Namespace Solare
             End If
 
             Dim sReader As New System.IO.StreamReader(p_pathPhvX)
+            If Err.Number <> 0 Then Return False
             Dim xmlReader As XmlTextReader = New XmlTextReader(sReader)
 
             ReadXml(xmlReader)
@@ -179,11 +181,10 @@ Namespace Solare
         End Sub
 
         ''' <summary>
-        ''' StreamWriter overwrites the existing file. With On Error Resume Next, a failed write
-        ''' gives no error to the caller.
+        ''' StreamWriter overwrites the existing file. A file that cannot be opened or written is
+        ''' passed on to the caller as an exception; WriteXml skips its own errors.
         ''' </summary>
         Public Sub Salva()
-            On Error Resume Next
             ' Apro Lo StreamWriter
             Dim sWriter As New System.IO.StreamWriter(p_pathPhvX)
             Dim xmlWriter As XmlTextWriter = New XmlTextWriter(sWriter)
