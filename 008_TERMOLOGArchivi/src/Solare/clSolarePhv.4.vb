@@ -219,12 +219,12 @@ Namespace Solare
             Dim alias0 As String
             Dim i As Integer = 1
 
-            ' One pass per alias, in the order H, W, C, L, V, T. Each element is optional, but one
+            ' One pass per alias, in the order H, W, C, L, V, T, A. Each element is optional, but one
             ' written out of this order is not matched.
             Do
                 array = Nothing
 
-                alias0 = Choose(i, "H", "W", "C", "L", "V", "T")
+                alias0 = Choose(i, "H", "W", "C", "L", "V", "T", "A")
 
 
                 If (reader.Name = "CaricoMensile" & alias0) Then
@@ -279,9 +279,8 @@ Namespace Solare
                     End If
                 End If
 
-                ' i stops at 6, so only the six aliases in Choose are looked for.
                 i += 1
-            Loop Until i > 6
+            Loop Until i > 7
 
             If reader.Name = "boolCalcoloAutomaticoEfficienza" Then
                 boolCalcoloAutomaticoEfficienza = CBool(reader.ReadElementString("boolCalcoloAutomaticoEfficienza"))

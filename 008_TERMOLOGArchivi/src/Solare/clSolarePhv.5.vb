@@ -117,7 +117,7 @@ Namespace Solare
             Dim sTipo As String
             ' Each list that is not Nothing becomes one element CaricoMensile plus its letter. The
             ' count is in attribute "n", and the values are in attributes v0, v1, and so on.
-            For intTipo = 1 To 6 '  [H;W;C;L;V;T]
+            For intTipo = 1 To 7 '  [H;W;C;L;V;T;A]
                 Select Case intTipo
                     Case 1 : vListaCaricoMensile = CaricoMensileH : sTipo = "H"
                     Case 2 : vListaCaricoMensile = CaricoMensileW : sTipo = "W"
