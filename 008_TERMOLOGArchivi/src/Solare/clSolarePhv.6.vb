@@ -42,6 +42,8 @@ Namespace Solare
 
             If EnergiaCaptataConvertitaAnnuale > CaricoElettricoAnnuale Then
                 p_ftot = 100
+            ElseIf CaricoElettricoAnnuale = 0 Then
+                p_ftot = 0
             Else
                 p_ftot = EnergiaCaptataConvertitaAnnuale / CaricoElettricoAnnuale * 100
             End If
