@@ -111,9 +111,10 @@ Namespace Solare
             ' Zero when the sun is at the zenith or the latitude is ±90; angoloAlfa then stays 0.
             If Cos(BETA) * Cos(p_Latitudine_Comune_Sessagesimale * UNITARIO) <> 0 Then
                 Dim calcolo As Double = (Sin(BETA) * Sin(p_Latitudine_Comune_Sessagesimale * UNITARIO) - (Sin(GAMMA * UNITARIO))) / (Cos(BETA) * Cos(p_Latitudine_Comune_Sessagesimale * UNITARIO))
-                ' Rounding can push the ratio just above 1; clamping keeps Acos from returning
+                ' Rounding can push the ratio just outside −1…1; clamping keeps Acos from returning
                 ' NaN.
                 If calcolo > 1 Then calcolo = 1
+                If calcolo < -1 Then calcolo = -1
                 angoloAlfa = Acos(calcolo)
             End If
             ' diventa NEGATIVO l'angolo alfa in ora NEGATIVA
@@ -801,6 +802,7 @@ Namespace Solare
             ' a nonzero numerator divided by zero gives infinity and a root of ±180, while 0/0
             ' gives NaN.
             Dim alfa_1 As Single = Atan(calcolo1) * 2 * (180 / PI), alfa_2 As Single = Atan(calcolo2) * 2 * (180 / PI)
+            calcoloDiverso_sottocasoF23_Rb(nMeseDa0a11) = False
             '========================================================================================
             If Delta2 <= 0 Then
                 ' il segno della somma di T e U dice se la superficie è sempre soleggiata o mai
