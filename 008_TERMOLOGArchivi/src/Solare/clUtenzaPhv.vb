@@ -199,6 +199,8 @@ Namespace Solare
 
             End If
 
+            Return Me.Energia
+
         End Function
 
         Sub New()
@@ -223,7 +225,7 @@ Namespace Solare
 
 
         ''' <summary>
-        ''' Tipo and GUIDUnita are not copied, so the clone takes Analitico and Nothing from New.
+        ''' Tipo and GUIDUnita are copied too, so the clone keeps its kind and its linked units.
         ''' </summary>
         Public Function Clone() As Object Implements System.ICloneable.Clone
 
@@ -241,6 +243,8 @@ Namespace Solare
                 .Protetto = Me.Protetto
                 .TipoCarico = Me.TipoCarico
                 .CaricoPartiComuni = Me.CaricoPartiComuni
+                .Tipo = Me.Tipo
+                .GUIDUnita = Me.GUIDUnita
 
                 ' The usage goes through its string form, so the clone gets its own arrays.
                 .setUso(Me.getUso)
