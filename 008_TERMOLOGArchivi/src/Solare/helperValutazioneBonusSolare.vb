@@ -221,7 +221,7 @@ Dim c9 As Integer         ' Importante per valutare se Demolizione e ricostruzio
                         ' 1 the cap is 1600 * 20 = 32000, so DetrazioneMassima = 32000, which
                         ' becomes 35200 at 110%.
                         If c4 > 20 Then c2 *= (20 / c4)
-                        ad.DetrazioneMassima = IIf(c2 > 48000, 48000, IIf(c2 > ad.SpesaMassima, ad.SpesaMassima, c2))
+                        ad.DetrazioneMassima = IIf(c2 > ad.SpesaMassima, ad.SpesaMassima, c2)
 
                     ElseIf B = 1 And D = 2 And E = 1 And F = 1 Then                              ' idoneo IRPEF e impianto FV in STORAGE e SisMaB + EcoB 
                         ad.SpesaMassima = IIf(c9 = 1, 1600, 2400) * IIf(c4 > 20, 20, c4)
@@ -409,6 +409,7 @@ Dim c9 As Integer         ' Importante per valutare se Demolizione e ricostruzio
                         ad.DetrazioneMassima = IIf(c2 > ad.SpesaMassima, ad.SpesaMassima, c2)
 
                         ad.SpesaMassimaBatteria = 1000 * c6
+                        ad.DetrazioneMassimaBatteria = IIf(c5 > 48000, 48000, IIf(c5 > ad.SpesaMassimaBatteria, ad.SpesaMassimaBatteria, c5))
 
                     End If
 
