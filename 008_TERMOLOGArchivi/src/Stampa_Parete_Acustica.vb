@@ -266,7 +266,7 @@ Private Sub Lnw()
                         myfield.Text = Format(pParete.DatiAcustici.Ln_F(14), "#,##0.0")
                     End If
                 Case "16_L".ToUpper
-                    myfield.Text = Format(pParete.DatiAcustici.Ln_F(15), "#,##0.00")
+                    myfield.Text = Format(pParete.DatiAcustici.Ln_F(15), "#,##0.0")
 
                 Case "Cl".ToUpper
                     myfield.Text = Format(pParete.DatiAcustici.Cl, "#,##0.0")
@@ -304,6 +304,7 @@ Private Sub Lnw()
                             iImg.VerticalScaling = 60
                             txText.Images.Add(iImg, myfield.Start - 1)
                         End If
+                        iImmagine.Dispose()
 
                     End If
             End Select
@@ -375,7 +376,7 @@ Private Sub Rw()
                         myfield.Text = Format(pParete.DatiAcustici.Rw_F(2), "#,##0.0")
                     End If
                 Case "4".ToUpper
-                        myfield.Text = Format(pParete.DatiAcustici.Rw_F(3), "#,##0.00")
+                        myfield.Text = Format(pParete.DatiAcustici.Rw_F(3), "#,##0.0")
 
                 Case "5".ToUpper
                     If pParete.DatiAcustici.Ottave Then
@@ -471,6 +472,7 @@ Private Sub Rw()
                             iImg.VerticalScaling = 60
                             txText.Images.Add(iImg, myfield.Start - 1)
                         End If
+                        iImmagine.Dispose()
 
                     End If
 
