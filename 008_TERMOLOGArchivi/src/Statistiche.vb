@@ -32,22 +32,27 @@ Public Class Statistiche
             s.Append(n.ToString())
             s.Append("|")
             cmd.CommandText = "SELECT COUNT(*) FROM Caldaie"
+            n = 0
             n = cmd.ExecuteScalar()
             s.Append(n.ToString())
             s.Append("|")
             cmd.CommandText = "SELECT COUNT(*) FROM Struttura"
+            n = 0
             n = cmd.ExecuteScalar()
             s.Append(n.ToString())
             s.Append("|")
             cmd.CommandText = "SELECT COUNT(*) FROM Precalcolate"
+            n = 0
             n = cmd.ExecuteScalar()
             s.Append(n.ToString())
             s.Append("|")
             cmd.CommandText = "SELECT COUNT(*) FROM Finestre"
+            n = 0
             n = cmd.ExecuteScalar()
             s.Append(n.ToString())
             s.Append("|")
             cmd.CommandText = "SELECT COUNT(*) FROM PontiTermici"
+            n = 0
             n = cmd.ExecuteScalar()
             s.Append(n.ToString())
 
