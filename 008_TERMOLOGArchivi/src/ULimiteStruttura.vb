@@ -293,7 +293,7 @@ Public Class ULimiteStruttura
 
 
         Dim tipoRel As clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE
-        ' This choice feeds the project branches below.
+        ' This choice feeds every lookup below.
         Select Case cosaCalcolo
             Case ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Legge90, ClGlobal.E_COSA_CALCOLO.Legge90_EDIFICIO_RIFERIMENTO_Dlgs_199
                 tipoRel = clFileXML_ULimite_Legge90.ENUM_TIPOLOGIARELAZIONE.Nuova_Costruzione
@@ -304,7 +304,7 @@ Public Class ULimiteStruttura
         If (_progettoCorrente Is Nothing) Then
             ' Without a project, the lookup depends only on date, zone index and the limits file
             ' name.
-            Return LimitiENormative.ritornaU_LEGGE90(E_TipoRel(), qualeStruttura, _Data, _zonaClimatica, Nothing, _NomeXMLLimiti)
+            Return LimitiENormative.ritornaU_LEGGE90(tipoRel, qualeStruttura, _Data, _zonaClimatica, Nothing, _NomeXMLLimiti)
         Else
             Select Case _progettoCorrente.Decreto
                 Case clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX, clProgetto.eDECRETO.Iso52016
