@@ -7,6 +7,8 @@ Imports TERMOLOG.WordProcessor
 Partial Public Class UcEditAnagrafica
     Inherits RensaTra.SearchAndEdit.EditControlBase
 
+    Private _campiIncompleti As Boolean
+
     Public Overrides Sub Modifica(IDElemento As Integer)
         Application.DoEvents()
         Me.SuspendLayout()
@@ -81,6 +83,10 @@ Partial Public Class UcEditAnagrafica
 
         Cursor.Current = Cursors.WaitCursor
         Try
+            If _campiIncompleti Then
+                MsgBox("Alcuni dati dell'anagrafica non sono stati caricati: salvataggio annullato.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                Return False
+            End If
             ' Both checks run before ReadCampiFromControllo, so anagrafica.Impresa here is still
             ' the value loaded from the database, not the one on screen.
             If Not RensaTra.HelperUserControl.HelperTextBox.CampiObbligatoriCompilati(Me) OrElse Not controllaCampi(anagrafica.Impresa, message) Then
@@ -358,6 +364,7 @@ Partial Public Class UcEditAnagrafica
 
     Private Sub InitCampiControllo()
 
+        _campiIncompleti = False
         txtRagioneSociale.Text = ""
         txtCognome.Text = ""
         txtNome.Text = ""
@@ -406,6 +413,7 @@ Partial Public Class UcEditAnagrafica
 
     End Sub
     Private Sub WriteCampiToControllo()
+        _campiIncompleti = False
         Try
             txtRagioneSociale.Text = anagrafica.RagioneSociale
             txtCognome.Text = anagrafica.Cognome
@@ -481,7 +489,8 @@ Partial Public Class UcEditAnagrafica
             chkDatiUguali.Checked = anagrafica.DatiUguali
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
-
+            _campiIncompleti = True
+            MsgBox("Alcuni dati dell'anagrafica non sono stati caricati.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
 
         End Try
     End Sub
@@ -495,7 +504,9 @@ Partial Public Class UcEditAnagrafica
             Dim img As New Bitmap(250, 250)
             Using g As Graphics = Graphics.FromImage(img)
                 Dim c As Color = Color.FromArgb(rnd.Next(0, 256), rnd.Next(0, 256), rnd.Next(0, 256))
-                g.FillRectangle(New SolidBrush(c), 0, 0, img.Width, img.Height)
+                Using b As New SolidBrush(c)
+                    g.FillRectangle(b, 0, 0, img.Width, img.Height)
+                End Using
             End Using
             Dim imgh As New Bitmap(img.Height, img.Height)
             Using g As Graphics = Graphics.FromImage(imgh)
@@ -504,6 +515,8 @@ Partial Public Class UcEditAnagrafica
 
                 Dim r As New Region(gr)
                 g.Clip = r
+                r.Dispose()
+                gr.Dispose()
                 g.DrawImage(img, Point.Empty)
 
                 'aggiunta iniziali
@@ -517,10 +530,11 @@ Partial Public Class UcEditAnagrafica
                 ' The text is centred with a 5-pixel shift to the right, e.g. width 80 gives x =
                 ' 125 - 40 + 5 = 90.
                 g.DrawString(s, f, Brushes.White, CSng(img.Height / 2 - datastringWidth / 2 + 5), CSng(img.Height / 2 - f.Height / 2))
+                f.Dispose()
 
             End Using
-            pctBoxMini.Image = imgh
-            pctBoxMaxi.Image = imgh
+            img.Dispose()
+            impostaMiniatura(imgh)
         Else
             'mostra foto utente
             Dim mstream As New System.IO.MemoryStream(imgbyte)
@@ -535,17 +549,29 @@ Partial Public Class UcEditAnagrafica
 
                 Dim r As New Region(gr)
                 g.Clip = r
+                r.Dispose()
+                gr.Dispose()
                 g.DrawImage(img, Point.Empty)
 
 
             End Using
+            img.Dispose()
+            mstream.Dispose()
             ' The same bitmap instance is shown in both picture boxes.
-            pctBoxMini.Image = imgh
-            pctBoxMaxi.Image = imgh
+            impostaMiniatura(imgh)
 
         End If
 
 
+    End Sub
+
+    Private Sub impostaMiniatura(imgh As Image)
+        Dim vecchiaMini As Image = pctBoxMini.Image
+        Dim vecchiaMaxi As Image = pctBoxMaxi.Image
+        pctBoxMini.Image = imgh
+        pctBoxMaxi.Image = imgh
+        If vecchiaMini IsNot Nothing Then vecchiaMini.Dispose()
+        If vecchiaMaxi IsNot Nothing AndAlso vecchiaMaxi IsNot vecchiaMini Then vecchiaMaxi.Dispose()
     End Sub
 
 End Class
