@@ -113,6 +113,8 @@ Partial Public Class UcEditAnagrafica
             anagrafica.fax_abitazione = ""
             anagrafica.StatoAbitazione = ""
             anagrafica.Comune_Abitazione = New ComuneSlim
+            anagrafica.cap_abitazione = ""
+            anagrafica.citta_abitazione = ""
             txtCitta_Abitazione.Text = ""
             txtCAP_Abitazione.Text = ""
         Else
