@@ -195,7 +195,8 @@ Public Class UcEditBollitore
 
     ''' <summary>Sposta i dati dall'oggeto al control</summary>
     Private Sub WriteCampiToControllo()
-        ' If one assignment throws, the controls after it keep their previous values.
+        ' If one assignment throws, the controls after it keep their initial values.
+        InitCampiControllo()
         Try
 
             lookupProduttore.ID = bollitore.IDProduttore
