@@ -72,9 +72,9 @@ Public Class UcEditGas
         ' listener is still suspended, so this change does not mark the record modified.
         Dim strNome As String = "Copia di " & gas.Nome
         If strNome.Length > 50 Then
-            ' Remove(49) keeps 49 characters. For example, a 45-character name plus the 9
-            ' characters of "Copia di " is 54, which is cut to 49.
-            txtNome.Text = strNome.Remove(49)
+            ' Remove(50) keeps 50 characters. For example, a 45-character name plus the 9
+            ' characters of "Copia di " is 54, which is cut to 50.
+            txtNome.Text = strNome.Remove(50)
         Else
             txtNome.Text = strNome
         End If
@@ -140,7 +140,10 @@ Public Class UcEditGas
     Private Function CheckCampi() As Boolean
         'controllo unicità nome
         Dim nome As String = txtNome.Text
-        Dim esisteNome As Boolean = DAGas.EsisteNomeGas(nomeDB, nome)
+        Dim esisteNome As Boolean = False
+        If gas.ID = 0 OrElse nome <> gas.Nome Then
+            esisteNome = DAGas.EsisteNomeGas(nomeDB, nome)
+        End If
         If esisteNome Then
             Dim msg As String = String.Format(My.Resources.In_archivio_è_già_presente_un_0, nome)
             MsgBox(msg, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
