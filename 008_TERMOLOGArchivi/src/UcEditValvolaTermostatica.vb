@@ -203,6 +203,8 @@ Public Class UcEditValvolaTermostatica
         txtDiametro.Text = ""
         txtMaxDeltaP.Text = ""
         txtCapitolato.Text = ""
+        txtKv.Text = ""
+        txtDescrizione.Text = ""
         Checkprf.Checked = False
 
         ' Preset is checked before initGrid, so the first column reads "Posizione".
@@ -210,6 +212,7 @@ Public Class UcEditValvolaTermostatica
 
         CtrImage1.Mostra("")
 
+        gridKv.RowCount = 0
         initGrid()
     End Sub
 
@@ -290,7 +293,7 @@ Public Class UcEditValvolaTermostatica
             .Capitolato = txtCapitolato.Text
             .Descrizione = txtDescrizione.Text
             .Capitolato = txtCapitolato.Text
-            .Autore = Strumenti.Programma.NomeProgrammaEnh("")
+            .Programma = Strumenti.Programma.NomeProgrammaEnh("")
             .DataModifica = Now
             .Immagine = CtrImage1.NomeImmagine
             .Codice = txtCodice.Text
@@ -386,12 +389,12 @@ Public Class UcEditValvolaTermostatica
         Dim deltap_min As Double
         Dim deltap_max As Double
         Dim deltaP_max_step As Double = 0
-        Dim deltaP_min_step As Double = 0
+        Dim deltaP_min_step As Double = Double.MaxValue
 
         For riga As Integer = 0 To gridKv.RowCount
-            ' Row 0 is the header, and its column 2 holds the text "Kv", so the non-numeric test
-            ' skips it.
-            If riga = 0 Then
+            ' Data rows take Kv from column 2 and non-numeric cells are skipped. Row 0 is the
+            ' header, so it plots the text-box Kv instead.
+            If riga > 0 Then
                 If Not IsNumeric(gridKv(riga, 2).Text) Then
                     Continue For
                 Else
@@ -526,7 +529,7 @@ Public Class UcEditValvolaTermostatica
     ''' <summary>
     ''' Ctrl+S and Esc are passed on to the parent through RaiseKeyDownShortcut.
     ''' </summary>
-    Private Sub TextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMArca.KeyDown, txtMArca.KeyDown, txtModello.KeyDown, txtCodice.KeyDown, txtDiametro.KeyDown, txtMaxDeltaP.KeyDown, txtCapitolato.KeyDown, txtDescrizione.KeyDown
+    Private Sub TextBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtMArca.KeyDown, txtTipo.KeyDown, txtModello.KeyDown, txtCodice.KeyDown, txtDiametro.KeyDown, txtMaxDeltaP.KeyDown, txtCapitolato.KeyDown, txtDescrizione.KeyDown
         If IsShortcutDaGestire(e) Then Me.RaiseKeyDownShortcut(e)
     End Sub
 
