@@ -12,6 +12,7 @@ Public Class UcEditVaso
     Private nomeDB As String = ""
     Private vaso As Elementi.VasoEspansione
     Private WithEvents dataListener As DataChangeListener
+    Private _campiIncompleti As Boolean
 
     Public Sub New()
         Me.InitializeComponent()
@@ -85,6 +86,10 @@ Public Class UcEditVaso
     Public Overrides Function Salva() As Boolean
         Cursor.Current = Cursors.WaitCursor
         Try
+            If _campiIncompleti Then
+                MsgBox("Alcuni dati del vaso non sono stati caricati: salvataggio annullato.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                Return False
+            End If
             If Not RensaTra.HelperUserControl.HelperTextBox.CampiObbligatoriCompilati(Me) Then
                 MsgBox(My.Resources.Uno_o_più_campi_obbligatori_no, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Resources.Attenzione)
                 Return False
@@ -142,6 +147,7 @@ Public Class UcEditVaso
     End Sub
 
     Private Sub InitCampiControllo()
+        _campiIncompleti = False
         Me.lookupProduttore.Text = ""
         Me.txtNome.Text = ""
         Me.txtModello.Text = ""
@@ -167,6 +173,7 @@ Public Class UcEditVaso
     End Sub
 
     Private Sub WriteCampiToControllo()
+        _campiIncompleti = False
         Try
             Me.lookupProduttore.ID = vaso.IDProduttore
             Me.txtNome.Text = vaso.Nome
@@ -211,9 +218,11 @@ Public Class UcEditVaso
             Me.panelDocumenti.SetListaParagrafi(vaso.Documenti)
             Me.panelDisegni.SetListaParagrafi(vaso.Disegni)
         Catch ex As Exception
-            ' An error while filling is logged and swallowed, and the fields set before it keep
-            ' their new values.
+            ' An error while filling is logged and shown, and Salva refuses to write the
+            ' half-filled fields back.
             LogWriter.Log.WriteException(ex)
+            _campiIncompleti = True
+            MsgBox("Alcuni dati del vaso non sono stati caricati.", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
         End Try
     End Sub
 
