@@ -418,19 +418,23 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
                 Case "FN"
                     var = splitLine(1) 'nome in formato testo
                 Case "ORG" 'Organizzazione
-                    Cognome = temp(0)
+                    temp = Split(splitLine(1), ";")
+                    If String.IsNullOrEmpty(Cognome) Then Cognome = temp(0)
                 Case "TITLE"
                     Titolo = splitLine(1)
                 Case "URL"
-                    Sito = splitLine(1)
+                    Sito = line.Substring(line.IndexOf(":") + 1)
                 Case "END" 'fine del contatto
                     Exit While
                 Case Else
                     If splitLine(0).ToUpper.StartsWith("EMAIL") Then
                         email = splitLine(1)
                     ElseIf splitLine(0).ToUpper.StartsWith("TEL") Then
-                        TelefonoBusiness = splitLine(1)
-                        TelefonoCellularBusiness = splitLine(1)
+                        If splitLine(0).ToUpper.Contains("CELL") Then
+                            TelefonoCellularBusiness = splitLine(1)
+                        Else
+                            TelefonoBusiness = splitLine(1)
+                        End If
                     ElseIf splitLine(0).ToUpper.StartsWith("ADR") Or splitLine(0).ToUpper.StartsWith("ITEM1.ADR") Then
                         temp = Split(splitLine(1), ";")
                         IndirizzoAbitazione = temp(2) 'se lo lascio vuoto me lo prende sempre come lavoro
@@ -462,8 +466,8 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
                         ' the file, otherwise var is still "" and the file is named ".jpg".
                         ' GetFileName drops any folder part that FN might contain.
                         Dim FilePath As String = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyPictures, IO.Path.GetFileName(var & ".jpg"))
-                        Immagini.RicampionamentoImmagine(FilePath, 120)
                         Immagini.DecodeImage(string_b64, FilePath)
+                        Immagini.RicampionamentoImmagine(FilePath, 120)
                         If IO.File.Exists(FilePath) Then
                             ImmagineBytes = HelperImmagini.ToByte(FilePath)
                         End If
@@ -493,7 +497,7 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
             C.cap_abitazione = CapAbitazione
             C.prov_abitazione = ProvinciaAbitazione
             C.tel_abitazione = TelefonoBusiness
-            C.cell_abitazione = TelefonoBusiness
+            C.cell_abitazione = TelefonoCellularBusiness
             If Not String.IsNullOrEmpty(CittaAbitazione) Then
                 Dim Abitazione As New ComuneSlim
                 Abitazione.RetrieveFromDbSqlCE(CittaAbitazione, Strumenti.Programma.Nome_db)
@@ -505,7 +509,7 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
             C.citta_studio = CittaStudio
             C.cap_studio = CapStudio
             C.prov_studio = ProvinciaStudio
-            C.tel_studio = TelefonoCellularBusiness
+            C.tel_studio = TelefonoBusiness
             C.cell_studio = TelefonoCellularBusiness
             If Not String.IsNullOrEmpty(CittaStudio) Then
                 Dim Studio As New ComuneSlim
@@ -584,9 +588,9 @@ Public Class UcRicercaAnagrafica : Inherits SearchControlTree
         On Error Resume Next
         Dim nFinale As Node
 
-        Dim n As Node = nodesCollection.Item(0).Nodes(0)
+        Dim n As Node = nodesCollection.Item(0)
         If n.Nodes.Count > 0 Then
-            n = GetPrimoNodoVisibile(n.Nodes)
+            nFinale = GetPrimoNodoVisibile(n.Nodes)
         Else
             Return n
         End If
