@@ -135,11 +135,12 @@ Public Class UcRicercaBatterieAccumulo
         Cursor.Current = Cursors.WaitCursor
 
         Try
-            ' Failures are only logged, so the caller is not told that the delete did not happen.
+            ' Failures are logged and passed on to the caller, so it knows the delete did not happen.
             ArchivioGenerale.DABatterieAccumulo.Delete(nomeDb, GetIDElementoSelezionato)
 
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
+            Throw
         Finally
             Cursor.Current = Cursors.Default
         End Try
