@@ -154,6 +154,7 @@ Public Class UcRicercaBollitori
 
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
+            Throw
         Finally
             Cursor.Current = Cursors.Default
         End Try
