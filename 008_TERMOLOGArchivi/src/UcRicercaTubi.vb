@@ -238,6 +238,7 @@ Public Class UcRicercaTubi
 
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
+            Throw
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -286,7 +287,7 @@ Public Class UcRicercaTubi
 
     Private Sub MostraTubiPerMateriale(ByRef nodoTipo As Node)
 
-        On Error Resume Next
+        On Error GoTo ErroreCaricamento
 
         If (nodoTipo Is Nothing OrElse nodoTipo.Tag <> TagNodi.Materiale) Then
             Exit Sub
@@ -335,6 +336,11 @@ Public Class UcRicercaTubi
             nodoSerie.Nodes.Add(nodoFiglio)
 
         Next
+
+        Exit Sub
+
+ErroreCaricamento:
+        LogWriter.Log.WriteException(Err.GetException())
 
     End Sub
 
