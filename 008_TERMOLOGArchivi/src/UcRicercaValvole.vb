@@ -135,10 +135,11 @@ Public Class UcRicercaValvole
     Public Overrides Sub Elimina()
         Cursor.Current = Cursors.WaitCursor
         Try
-            ' Errors are logged and not rethrown, so the caller is not told when a delete fails.
+            ' Errors are logged and rethrown, so the caller is told when a delete fails.
             DAValvolaSicurezza.Delete(nomeDb, GetIDElementoSelezionato)
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
+            Throw
         Finally
             Cursor.Current = Cursors.Default
         End Try
