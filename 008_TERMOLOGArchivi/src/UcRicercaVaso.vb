@@ -165,8 +165,9 @@ Public Class UcRicercaVaso : Inherits SearchControlTree
         Try
             ArchivioGenerale.DAVasiEspansione.Delete(Me.nomeDb, GetIDElementoSelezionato)
         Catch ex As Exception
-            ' The failure is only logged; the caller is not told the delete did not happen.
+            ' The failure is logged and passed on to the caller.
             LogWriter.Log.WriteException(ex)
+            Throw
         Finally
             Cursor.Current = Cursors.Default
         End Try
@@ -203,8 +204,6 @@ Public Class UcRicercaVaso : Inherits SearchControlTree
 
     Private Sub MostraVasiPerTipo(ByRef nodoTipo As Node)
 
-        On Error Resume Next
-
         If nodoTipo Is Nothing OrElse nodoTipo.Tag <> TagNodi.Tipo Then Exit Sub
 
         Dim tipoVaso = CInt(nodoTipo.Name.Replace("Tipologia", ""))
@@ -215,15 +214,15 @@ Public Class UcRicercaVaso : Inherits SearchControlTree
             nodo = New Node
             nodo.Tag = TagNodi.Vaso
             nodo.Name = CStr(R("IDVaso"))
-            nodo.Text = CStr(R("Nome"))
+            nodo.Text = R("Nome").ToString()
 
             nodo.Style = Me.pStile
 
-            nodo.Cells.Add(New Cell(CStr(R("Produttore"))))
-            nodo.Cells.Add(New Cell(CStr(R("Modello"))))
-            nodo.Cells.Add(New Cell(CStr(R("CapacitaLT")), TreeRicerca.Styles("stylefar")))
-            nodo.Cells.Add(New Cell(VasoEspansione.DiametroStandardToString(CInt(R("RaccordoPOLLICI"))), TreeRicerca.Styles("stylefar")))
-            nodo.Cells.Add(New Cell(CStr(R("PressioneMaxBAR")), TreeRicerca.Styles("stylefar")))
+            nodo.Cells.Add(New Cell(R("Produttore").ToString()))
+            nodo.Cells.Add(New Cell(R("Modello").ToString()))
+            nodo.Cells.Add(New Cell(R("CapacitaLT").ToString(), TreeRicerca.Styles("stylefar")))
+            nodo.Cells.Add(New Cell(If(IsDBNull(R("RaccordoPOLLICI")), "", VasoEspansione.DiametroStandardToString(CInt(R("RaccordoPOLLICI")))), TreeRicerca.Styles("stylefar")))
+            nodo.Cells.Add(New Cell(R("PressioneMaxBAR").ToString(), TreeRicerca.Styles("stylefar")))
 
             ' Cell 0 is the node text, so 3 to 5 are capacity, fitting and pressure,
             ' right-aligned.
