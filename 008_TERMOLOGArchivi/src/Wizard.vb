@@ -413,10 +413,10 @@ Public Class Wizard
                 s = reader.ReadElementString()
 
                 ' convert the string to a DateTime
-                If DateTime.TryParseExact(s, "M/dd/yyyy", My.Application.Culture, DateTimeStyles.AssumeUniversal, DatASopralluogo) Then
+                If DateTime.TryParseExact(s, My.Application.Culture.DateTimeFormat.ShortDatePattern, My.Application.Culture, DateTimeStyles.AssumeLocal, DatASopralluogo) Then
                     DatASopralluogo = DatASopralluogo.ToLocalTime
                 Else
-                    DatASopralluogo = CDate(s).ToLocalTime
+                    DatASopralluogo = CDate(s)
                 End If
 
             End If
@@ -716,6 +716,12 @@ Public Class Wizard
             If reader.Name = "indiceParetePorta" Then
                 Me.indiceParetePorta = Val(reader.ReadElementString("indiceParetePorta"))
             End If
+            If reader.Name = "IG_Ponti_Soffitti" Then
+                Me.IG_Ponti_Soffitti = Val(reader.ReadElementString("IG_Ponti_Soffitti"))
+            End If
+            If reader.Name = "IG_Ponti_SoffittiColor" Then
+                Me.IG_Ponti_Soffitti_colore = Color.FromArgb(Val(reader.ReadElementString("IG_Ponti_SoffittiColor")))
+            End If
 
 
             ' Closes Wizard. Every optional element above must have been consumed or passed over
@@ -734,9 +740,9 @@ Public Class Wizard
         On Error Resume Next
         writer.WriteStartElement("Wizard")
         writer.WriteElementString("ColoreFinitura", CType(ColoreFinitura, String))
-        ' Only the short date of the UTC time is written, in the current culture's short date
+        ' Only the short date of the local time is written, in the current culture's short date
         ' format.
-        writer.WriteElementString("DatASopralluogo", DatASopralluogo.ToUniversalTime.ToShortDateString)
+        writer.WriteElementString("DatASopralluogo", DatASopralluogo.ToShortDateString)
 
         For i As Integer = 0 To 7
             For j As Integer = 0 To 7
@@ -934,6 +940,8 @@ Public Class Wizard
 
         writer.WriteElementString("Serramento_Allineamento", Str(Serramento_Allineamento))
         writer.WriteElementString("indiceParetePorta", Str(indiceParetePorta))
+        writer.WriteElementString("IG_Ponti_Soffitti", Str(IG_Ponti_Soffitti))
+        writer.WriteElementString("IG_Ponti_SoffittiColor", Str(IG_Ponti_Soffitti_colore.ToArgb))
 
         writer.WriteEndElement()
     End Sub
