@@ -467,7 +467,7 @@ Public Class clApportoSolare
 
         ' The connection passed here is never Nothing, so the inner call never closes it. Closing
         ' stays with this method when it opened the connection.
-        Me.writeOnDB(connection)
+        result = (Me.writeOnDB(connection) > 0)
 
         If f_closeCnn Then
             connection.Close()
