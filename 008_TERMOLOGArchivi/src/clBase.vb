@@ -130,8 +130,8 @@ Public Class clMontante
         Return Nothing
     End Function
     Public Overrides Sub ReadXml(reader As XmlReader)
-        ' Any read error is skipped silently, leaving Altezza at its previous value.
-        On Error Resume Next
+        ' Any read error is raised to the caller.
+        On Error GoTo 0
         MyBase.ReadXml(reader)
         ' Val reads only "." as the decimal separator, so a comma written under another culture is
         ' swapped first; text Val cannot parse gives 0. Must read after the base, in the same
