@@ -227,6 +227,8 @@ Public Class clCalcoliImpianto
 
         For i = 0 To pImpianto.collOggetti.Count - 1
 
+            wattVent = 0
+
             If pImpianto.collOggetti(i).isCollettore Then
                 elencoElem = TornaAlGeneratore(i)
 
@@ -1167,6 +1169,7 @@ isolato:
 
                 'calcolo e porto all'interno dell'elemento pannello le rileva per il suo dimensionamento
                 With CType(pImpianto.collOggetti(i), clPannello)
+                    StrutturaOpaca = Nothing
                     If .idPaVSofCop > 0 Then
                         If Not dizOpache.ContainsKey(.idPaVSofCop) Then
                             Dim nuovaopaca As New Opaca
@@ -1177,13 +1180,15 @@ isolato:
                     End If
                     calcolo_PreCalcolaPannello(StrutturaOpaca, CType(pImpianto.collOggetti(i), clPannello))
                     ' The warning triggers when LambdaM is below 0.1. At most four panels are
-                    ' listed, counted by debug, and a closing line then says that others share
-                    ' the problem.
-                    If .LambdaM < 0.1 And debug < 4 Then
-                        messaggio = messaggio & _
-                            String.Format("Il pannello {0} del locale {1} è immerso in uno strato isolante, quindi la sua resa può essere molto bassa. Controlla gli strati del pavimento o la profondità del pannello", .Descrizione, pImpianto.collLocali.Find(CType(pImpianto.collOggetti(i), clPannello).GUID_Locale).NomeLocale)
-                        messaggio = messaggio & vbCrLf
-                        messaggio = messaggio & vbCrLf
+                    ' listed, debug counts every panel with the problem, and when there are
+                    ' more than four a closing line says that others share the problem.
+                    If .LambdaM < 0.1 Then
+                        If debug < 4 Then
+                            messaggio = messaggio & _
+                                String.Format("Il pannello {0} del locale {1} è immerso in uno strato isolante, quindi la sua resa può essere molto bassa. Controlla gli strati del pavimento o la profondità del pannello", .Descrizione, pImpianto.collLocali.Find(CType(pImpianto.collOggetti(i), clPannello).GUID_Locale).NomeLocale)
+                            messaggio = messaggio & vbCrLf
+                            messaggio = messaggio & vbCrLf
+                        End If
                         debug += 1
                     End If
 
@@ -1233,7 +1238,7 @@ isolato:
 
 
         If messaggio <> "" Then
-            If debug > 3 Then
+            If debug > 4 Then
                 messaggio = messaggio & "Altri pannelli non elencati hanno lo stesso problema."
             End If
             MsgBox(messaggio, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
@@ -1662,6 +1667,7 @@ isolato:
                     Dim qratio, qCalcolato As Single
                     pannell = pImpianto.collOggetti(i)
                     pannell.Wadd = 0
+                    portataLocale = 0
 
                     'Verifica della potenza assorbita dalle adduzioni per diminuire quella del pannello
                     If pannell.CollAdduzioni.Count > 0 Then
@@ -2053,7 +2059,7 @@ distribuisciPortata:
                             ' Count - 1 marks the end of the line. These losses use norad True
                             ' and tmedia 0, i.e. water properties at 0 °C.
                             perditaAccum += calcolo_Perdita(k, True, 0)
-                            For r = 1 To pImpianto.collOggetti.Count - 1
+                            For r = 0 To pImpianto.collOggetti.Count - 1
                                 If pImpianto.collOggetti(r).istanzaDisegno.Link = k Then Exit For
                             Next
                             If r - 1 = pImpianto.collOggetti.Count - 1 Then Exit Do
@@ -2769,7 +2775,7 @@ distribuisciPortata:
 
                 'calcola velocita'
                 Dim cltubo As clTubo = pImpianto.GetTubo(i)
-                If cltubo.FiInt <> 0 Then velocita = portata / (PI * (cltubo.FiInt / 2000) ^ 2)
+                If cltubo.FiInt <> 0 Then velocita = portata / (PI * (cltubo.FiInt / 2000) ^ 2) Else velocita = 0
 
                 velocita = velocita / 3600000
                 cltubo.istanzaCalcolo.Velocita = velocita
@@ -2891,6 +2897,7 @@ distribuisciPortata:
             ' last adduction for panels. The walk stops at a broken link or at an element with
             ' no loss.
             If pImpianto.collOggetti(i).isTerminale Then
+                lastZero = -1
                 'assegno il bollino al radiatore se esiste una porta a pressione massima e l'altra minima
 
                 If pImpianto.collOggetti(i).isVentilConvettore Then
@@ -3374,14 +3381,14 @@ distribuisciPortata:
     End Property
 
     ''' <summary>
-    ''' PerditaUnitaria of the first generator. 0 when there is none.
+    ''' PerditaTot of the first generator. 0 when there is none.
     ''' </summary>
     Public ReadOnly Property Htotale() As Double
         Get
             For i As Integer = 0 To pImpianto.collOggetti.Count - 1
                 If pImpianto.collOggetti(i).isGeneratore Then
                     Dim gen As clGeneratore = CType(pImpianto.collOggetti(i), clGeneratore)
-                    Htotale = gen.istanzaCalcolo.PerditaUnitaria
+                    Htotale = gen.istanzaCalcolo.PerditaTot
                     Exit For
                 End If
             Next

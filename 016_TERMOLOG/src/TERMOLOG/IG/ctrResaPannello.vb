@@ -63,6 +63,7 @@ Public Class ctrResaPannello
                 Dim maggiorazione As Double = Pannello.Maggiorazione / 100
                 Dim percento As Double = Pannello.Percentuale / 100
                 Dim Loc As clLocaleImpianti = ClGlobal.impi.collLocali.Find(Pannello.GUID_Locale)
+                WattFiltroMaggior = 0
                 ' Room heat is scaled by the surcharge and the panel's share. For example, 1000 W
                 ' with Maggiorazione 10 and Percentuale 50 gives 1000 × 1.1 × 0.5 = 550 W.
                 Pannello.Watt = clCalcoliImpianto.daLocaleAWatt(Loc, WattFiltroMaggior) * (1 + maggiorazione) * percento
