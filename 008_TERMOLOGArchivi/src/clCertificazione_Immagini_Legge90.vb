@@ -207,6 +207,7 @@ Public Class clCertificazione_Immagini_Legge90
         Dim AltezzaFreccia As Integer = 90
 
         ' Edificio nuovo
+        If Font IsNot Nothing Then Font.Dispose()
         Font = New System.Drawing.Font(nomeFONT, 12)
         GraficaTesto.DrawString("Se nuovi:", Font, Brushes.Black, X0, Y0, New StringFormat())
 
@@ -256,12 +257,14 @@ Public Class clCertificazione_Immagini_Legge90
         Dim YTesto As Integer = CInt(PuntaSx.Y - Dimensione.Height / 2)
         Dim XTesto As Integer = CInt(XInizio + (XFine - XInizio) / 2 - Dimensione.Width / 2)
 
+        Font.Dispose()
         Font = New System.Drawing.Font(nomeFONT, 12, FontStyle.Bold)
         GraficaTesto.DrawString(Testo, Font, Brushes.Black, XTesto, YTesto, New StringFormat())
 
         Y0 = PuntoBassoSx.Y + 20
 
         ' Edificio esistente
+        Font.Dispose()
         Font = New System.Drawing.Font(nomeFONT, 12)
         GraficaTesto.DrawString("Se esistenti:", Font, Brushes.Black, X0, 150, New StringFormat())
 
@@ -271,6 +274,7 @@ Public Class clCertificazione_Immagini_Legge90
 
         ' The arrow for existing buildings is always drawn in the class D colour, whatever the
         ' computed class.
+        Pennello.Dispose()
         Pennello = New SolidBrush(Colore_D)
 
         PuntoAltoSx = New Point(X0, Y0)
@@ -300,6 +304,11 @@ Public Class clCertificazione_Immagini_Legge90
 
         Dim NomeFile As String = OUTPUT_nomefileImmagine_PrestazioneEnergeticaGlobale_PRO(ClGlobal.folderTemp, GUID_Certificazione, StoCalcolando_DIAGNOSI)
         Bmp.Save(NomeFile, ImageFormat.Png)
+
+        Pennello.Dispose()
+        GraficaTesto.Dispose()
+        Grafica.Dispose()
+        Bmp.Dispose()
     End Sub
 
     ''' <summary>
