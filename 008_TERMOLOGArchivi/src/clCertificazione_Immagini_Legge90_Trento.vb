@@ -449,7 +449,9 @@ Public Class clCertificazione_Immagini_Legge90_Trento
         Dim f As New Point(dX + 41, dY + 24)
         Dim g As New Point(dX + 25, dY + 24)
         Dim h As New Point(dX, dY + 1)
-        GraphicsMain.FillPolygon(New SolidBrush(Get_Colore_From_Classe(ClasseCorretto)), {a, b, c, d, e, f, g, h})
+        Dim brushClasse As New SolidBrush(Get_Colore_From_Classe(ClasseCorretto))
+        GraphicsMain.FillPolygon(brushClasse, {a, b, c, d, e, f, g, h})
+        brushClasse.Dispose()
 
         Dim sf As New StringFormat
         sf.Alignment = StringAlignment.Near
@@ -484,6 +486,9 @@ Public Class clCertificazione_Immagini_Legge90_Trento
         sf = Nothing
         sf2 = Nothing
 
+        font.Dispose()
+        font_Classe.Dispose()
+        font_Valore.Dispose()
         font = Nothing
         font_Classe = Nothing
 
@@ -496,6 +501,7 @@ Public Class clCertificazione_Immagini_Legge90_Trento
             Dim p0 As New Pen(Color.Black, 8)
             GraphicsMain.DrawLine(p0, a1, b1)
             GraphicsMain.DrawLine(p0, b1, c1)
+            p0.Dispose()
             p0 = Nothing
 
         End If
@@ -598,6 +604,7 @@ Public Class clCertificazione_Immagini_Legge90_Trento
 
         Dim nomeFileOutput_Edificio As String = OUTPUT_nomefileImmagine_ServiziPresenti_TRENTO(ClGlobal.folderTemp, GUID_Certificazione, StoCalcolando_DIAGNOSI)
         bmp.Save(nomeFileOutput_Edificio, Imaging.ImageFormat.Png)
+        PCroci.Dispose()
 
 
         P_1 = Nothing
@@ -637,6 +644,8 @@ Public Class clCertificazione_Immagini_Legge90_Trento
 
         Dim nomeFileOutput_Edificio As String = OUTPUT_nomefileImmagine_PrestazioneInverno_TRENTO(ClGlobal.folderTemp, GUID_Certificazione, StoCalcolando_DIAGNOSI)
         bmp.Save(nomeFileOutput_Edificio, Imaging.ImageFormat.Png)
+        GraphicsMain.Dispose()
+        bmp.Dispose()
 
 
         'ESTATE
@@ -658,6 +667,7 @@ Public Class clCertificazione_Immagini_Legge90_Trento
 
         nomeFileOutput_Edificio = OUTPUT_nomefileImmagine_PrestazioneEstate_TRENTO(ClGlobal.folderTemp, GUID_Certificazione, StoCalcolando_DIAGNOSI)
         bmp.Save(nomeFileOutput_Edificio, Imaging.ImageFormat.Png)
+        PCroci.Dispose()
 
 
         P_1 = Nothing
