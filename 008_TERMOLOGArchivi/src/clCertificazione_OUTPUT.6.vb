@@ -119,6 +119,7 @@ Partial Public Class clCertificazione_OUTPUT
             If PCI = 0 Then PCI = 1
             Dim electricityConsumption = result / 3.6 / (PCI)
             If Not Programma.isNumero(electricityConsumption) Then electricityConsumption = 0
+            result = electricityConsumption
         End If
 
         Return result
