@@ -22,9 +22,9 @@ Partial Public Class clCertificazione_OUTPUT
         Dim GUID_CER_locale As String
         GUID_CER_locale = GUID_Certificazione
 
-        ' From here any failing statement is skipped and execution goes on with the next one. A
-        ' conversion or reader error leaves that property unchanged instead of stopping the load.
-        On Error Resume Next
+        ' From here any failing statement stops the load and the error reaches the caller. A
+        ' conversion or reader error is not skipped.
+        On Error GoTo 0
 
         ' Inizio a leggere il primo elemento
         reader.Read()
@@ -52,8 +52,7 @@ Partial Public Class clCertificazione_OUTPUT
 
             If reader.Name = "Ce" Then
                 ' The element text goes through VB's implicit String to Boolean conversion. Text
-                ' it cannot convert raises an error that On Error Resume Next skips, so Cened
-                ' stays False.
+                ' it cannot convert raises an error that stops the load and reaches the caller.
                 Cened = reader.ReadElementString("Ce")
             End If
 
@@ -1637,8 +1636,7 @@ Partial Public Class clCertificazione_OUTPUT
             End If
 
             ' Closes </clCertificazione_OUTPUT>. If any element was left unread, the reader is not
-            ' on the end tag and ReadEndElement raises an XmlException. On Error Resume Next skips
-            ' it, so the reader stays inside the element for whatever reads next.
+            ' on the end tag and ReadEndElement raises an XmlException, which reaches the caller.
             reader.ReadEndElement()
 
         End If
