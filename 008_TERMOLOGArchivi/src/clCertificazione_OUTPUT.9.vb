@@ -31,6 +31,7 @@ Partial Public Class clCertificazione_OUTPUT
 
         Dim nomeFileXML As String = RecuperaNomeXML(_FolderTemp, GUID_Certificazione, _StoCalcolandoConComuneTORINO_Legge_192, _StoCalcolandoConComuneTRENTO_Legge_192, _StoCalcolando_SCENARIO_MIGLIORATO, _StoCalcolando_SCENARIO_TAILORED, _GUID_SCENARIO, _CosaCalcolo, tailored2)
 
+        On Error GoTo ErroreScrittura
         Dim myWriter As New System.IO.StreamWriter(nomeFileXML)
         Dim myXML_Writer As New System.Xml.XmlTextWriter(myWriter)
 
@@ -40,6 +41,12 @@ Partial Public Class clCertificazione_OUTPUT
         ' stream before the file is closed.
         myXML_Writer.Close()
         myWriter.Close()
+        Exit Sub
+
+ErroreScrittura:
+        Dim errore As Exception = Err.GetException()
+        If myWriter IsNot Nothing Then myWriter.Dispose()
+        Throw errore
 
     End Sub
 
@@ -72,10 +79,11 @@ Partial Public Class clCertificazione_OUTPUT
         Dim myXML_reader As New System.Xml.XmlTextReader(myReader)
 
         ReadXml(myXML_reader)
+        Dim letturaRiuscita As Boolean = (Err.Number = 0)
 
         myXML_reader.Close()
         myReader.Close()
-        CaricaDaXML = True
+        CaricaDaXML = letturaRiuscita
     End Function
 
 
