@@ -793,8 +793,8 @@ Imports WW.Math.Geometry
 
             Dim line As New WW.Math.Geometry.Line2D(x1, y1, x2 - x1, y2 - y1)
             Dim dist As Double = line.GetDistance(New WW.Math.Point2D(x, y))
-            If dist < dmin Then
-                Dim p1 As WW.Math.Point2D = line.GetClosestPoint(New WW.Math.Point2D(x, y))
+            Dim p1 As WW.Math.Point2D = line.GetClosestPoint(New WW.Math.Point2D(x, y))
+            If dist < dmin AndAlso p1.X >= Math.Min(x1, x2) - dmin AndAlso p1.X <= Math.Max(x1, x2) + dmin AndAlso p1.Y >= Math.Min(y1, y2) - dmin AndAlso p1.Y <= Math.Max(y1, y2) + dmin Then
                 xref = p1.X
                 yref = p1.Y
                 idSeg = i
