@@ -75,13 +75,13 @@ Public Class clCollettore
 
         Dim daChiudere As Boolean
 
+        If _id = Nothing Then Return Nothing
 
         If connection Is Nothing Then
             connection = clHelperDBSqlCE.getConnection()
             daChiudere = True
         End If
 
-        If _id = Nothing Then Return Nothing
         If connection Is Nothing Then Return Nothing
         ' A connection passed in by the caller must already be open; a closed one returns 0
         ' without reading. Only a connection obtained here is closed in Finally.
@@ -576,6 +576,7 @@ Public Class clCollettore
                         ' width value 850 gives 21.59, 30% is 6.477; an image of 600 px is 15.875
                         ' cm, so the scale is about 40.8% before the factor.
                         Dim largP As Double = img.Width * 0.026458
+                        img.Dispose()
                         Dim percLogo As Double = 100 * ((0.3 * (largPag * 0.0254)) / largP) * GestoreTxtControl.MaggiorazioneCaratteri()
                         GestoreTxtControl.InserisciImmagine(textControl1, nfile,
                                                            True, CInt(percLogo), CInt(percLogo))
@@ -619,10 +620,10 @@ Public Class clCollettore
         'salvo
         Dim nomeFile As String
         nomeFile = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "collettore.doc")
-        GestoreTxtControl.SalvaFile(textControl1, nomeFile)
-
         'aggiungo pié di pagina
         StampaGenerica.AggiungiPieDiPagina(textControl1, False, False, Nothing)
+        GestoreTxtControl.SalvaFile(textControl1, nomeFile)
+        textControl1.Dispose()
         Return nomeFile
     End Function
 
