@@ -130,6 +130,7 @@ Public Class clCollezioneApportiSolari
             cmd.CommandText = "SELECT * FROM APPORTI WHERE GUIDApporti = @GUIDApporti"
             cmd.Parameters.AddWithValue("@GUIDApporti", If(guidApporti, String.Empty))
             Dim reader As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
+            If reader Is Nothing Then Return
             While reader.Read
                 Dim app As New clApportoSolare
                 app.RecuperaDati(reader)
