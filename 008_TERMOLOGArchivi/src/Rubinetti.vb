@@ -38,12 +38,13 @@ Public Class clCollezioneRubinetti
                 ' caller's text never reaches the SQL. Diametro always sorts ascending.
                 Dim direzione As String = If(ordine IsNot Nothing AndAlso ordine.Trim.ToUpper = "DESC", " DESC", " ASC")
                 cmd.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, diametro", direzione)
-                Dim tb As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
-                While tb.Read
-                    Dim elem As New clRubinetto
-                    elem.readDataFromRecord(tb)
-                    Me.Add(elem)
-                End While
+                Using tb As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
+                    While tb.Read
+                        Dim elem As New clRubinetto
+                        elem.readDataFromRecord(tb)
+                        Me.Add(elem)
+                    End While
+                End Using
             Catch ex As Exception
                 ' On error the list keeps the rows read so far.
                 LogWriter.Log.WriteException(ex)
@@ -476,12 +477,13 @@ Public Class clCollezioneT
                 ' always sorts ascending.
                 Dim direzione As String = If(ordine IsNot Nothing AndAlso ordine.Trim.ToUpper = "DESC", " DESC", " ASC")
                 cmd.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, diametro", direzione)
-                Dim tb As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
-                While tb.Read
-                    Dim elem As New clT
-                    elem.readDataFromRecord(tb)
-                    Me.Add(elem)
-                End While
+                Using tb As System.Data.SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
+                    While tb.Read
+                        Dim elem As New clT
+                        elem.readDataFromRecord(tb)
+                        Me.Add(elem)
+                    End While
+                End Using
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
             Finally

@@ -51,13 +51,14 @@ Public Class clCollezioneCollettori
                     Dim direzione As String = If(ordine IsNot Nothing AndAlso ordine.Trim.ToUpper = "DESC", " DESC", " ASC")
                     cmd.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, diametro", direzione)
                 End If
-                Dim trov As SqlCeDataReader = cmd.ExecuteReader
+                Using trov As SqlCeDataReader = cmd.ExecuteReader
                 Dim col As clCollettore
                 While trov.Read()
                     col = New clCollettore
                     col.readDataFromRecord(trov)
                     Me.Add(col)
                 End While
+                End Using
             Catch ex As Exception
                 ' Errors are logged and not rethrown, so rows read before a failure stay in
                 ' the list.
