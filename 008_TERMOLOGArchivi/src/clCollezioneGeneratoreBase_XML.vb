@@ -45,7 +45,7 @@ Public Class clCollezioneGeneratoreBase_XML
         Return Nothing
     End Function
     Sub ReadXml(reader As Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
-        On Error Resume Next
+        On Error GoTo 0
         ' Both the short tags and the older long tags are accepted, so files written with either
         ' naming still load. Any other element leaves the list unchanged.
         If reader.Name = "g_b" OrElse reader.Name = "Generatori_Base" Then
