@@ -136,7 +136,7 @@ Public Class clCollezioneGeneratore_DB
                 cmd.Parameters.AddWithValue("@Stato", If(Stato, ""))
                 cmd.Parameters.AddWithValue("@GUID_EI", If(GUID_Centrale, ""))
                 dr = cmd.ExecuteReader()
-                Do While dr.Read()
+                Do While dr IsNot Nothing AndAlso dr.Read()
                     nomeFileGeneratoreXML = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
                     If File.Exists(nomeFileGeneratoreXML) Then
                         File.Delete(nomeFileGeneratoreXML)
@@ -189,7 +189,7 @@ Public Class clCollezioneGeneratore_DB
             cmd.Parameters.AddWithValue("@Stato", If(Stato, ""))
             cmd.Parameters.AddWithValue("@GUID_EI", If(GUID_EI, ""))
             dr = cmd.ExecuteReader()
-            Do While dr.Read()
+            Do While dr IsNot Nothing AndAlso dr.Read()
                 nomeFileGeneratoreXML = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, dr.Item("GUID_XML"))
                 If File.Exists(nomeFileGeneratoreXML) Then
                     File.Delete(nomeFileGeneratoreXML)
@@ -252,7 +252,7 @@ Public Class clCollezioneGeneratore_DB
                 cmd.Parameters.AddWithValue("@GUID_EI", GUIDCentraleTermica)
             End If
             dr = cmd.ExecuteReader()
-            While dr.Read
+            While dr IsNot Nothing AndAlso dr.Read
                 gen = New clGeneratore_DB(folderTemp)
                 gen.RecuperaDati(dr)
                 Me.Add(gen)
