@@ -18,6 +18,11 @@ Public Class clCollezioneStaticaTubi
         ' holding collezioneTubi sees the reloaded pipes.
         If collezioneTubi Is Nothing Then collezioneTubi = New clCollezioneTubi Else collezioneTubi.Clear()
         collezioneTubi.readFromDB(Nothing, "", Materiale, "ASC", 0)
+        If Err.Number <> 0 Then
+            Dim errore As Exception = Err.GetException()
+            On Error GoTo 0
+            Throw errore
+        End If
     End Sub
 End Class
 
@@ -76,7 +81,7 @@ Public Class clCollezioneOggetti
         ' The loop runs backwards so that removing an element does not shift the indices still
         ' to be visited.
         For i As Integer = Me.Count - 1 To 0 Step -1
-            If MyBase.Item(i).istanzaDisegno.Livello = livello Then
+            If MyBase.Item(i).istanzaDisegno IsNot Nothing AndAlso MyBase.Item(i).istanzaDisegno.Livello = livello Then
                 Me.Remove(MyBase.Item(i))
             End If
         Next
