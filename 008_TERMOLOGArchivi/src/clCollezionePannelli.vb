@@ -35,12 +35,13 @@ Public Class clCollezionePannelli
                         Dim verso As String = If(ordine IsNot Nothing AndAlso ordine.Trim.ToUpper = "DESC", " DESC", " ASC")
                         comm.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, de {0}", verso)
                     End If
-                    Dim rd As SqlCeDataReader = comm.ExecuteReader()
-                    While rd.Read
-                        Dim pan As New clPannello
-                        pan.readDataFromRecord(rd)
-                        Me.Add(pan)
-                    End While
+                    Using rd As SqlCeDataReader = comm.ExecuteReader()
+                        While rd.Read
+                            Dim pan As New clPannello
+                            pan.readDataFromRecord(rd)
+                            Me.Add(pan)
+                        End While
+                    End Using
                 Catch ex As Exception
                     ' Errors are logged and not rethrown, so a failure keeps any rows already
                     ' added.
