@@ -69,13 +69,14 @@ Public Class clCollezioneTubi
                 End If
 
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-                Dim rs As SqlCeDataReader = sqlDBCmd.ExecuteReader
+                Using rs As SqlCeDataReader = sqlDBCmd.ExecuteReader
 
                 Do While rs.Read
                     Dim tubo As New clTubo
                     tubo.readDataFromRecord(rs)
                     Me.Add(tubo)
                 Loop
+                End Using
 
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
