@@ -51,13 +51,15 @@ Public Class clCollezioneValvole
                 End If
 
                 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-                Dim rs As SqlCeDataReader = sqlDBCmd.ExecuteReader
+                Using rs As SqlCeDataReader = sqlDBCmd.ExecuteReader
 
                 Do While rs.Read
                     Dim elem As New clValvola
                     Call elem.readDataFromRecord(rs)
                     Me.Add(elem)
                 Loop
+
+                End Using
 
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
