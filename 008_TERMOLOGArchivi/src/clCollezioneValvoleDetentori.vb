@@ -52,14 +52,15 @@ Public Class clCollezioneValvoleDetentori
                     Dim direzione As String = If(ordine IsNot Nothing AndAlso ordine.Trim.ToUpperInvariant = "DESC", " DESC", " ASC")
                     command.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, diametro", direzione)
 
-                    Dim reader As SqlCeDataReader = command.ExecuteReader
-                    While reader.Read
+                    Using reader As SqlCeDataReader = command.ExecuteReader
+                        While reader.Read
 
-                        Dim ele As New clValvoleDetentori
-                        ele.readDataFromRecord(reader)
-                        Me.Add(ele)
+                            Dim ele As New clValvoleDetentori
+                            ele.readDataFromRecord(reader)
+                            Me.Add(ele)
 
-                    End While
+                        End While
+                    End Using
 
                 Catch ex As Exception
                     ' Errors are logged, not rethrown; rows read before the failure stay in
