@@ -155,8 +155,9 @@ Public Class clComputo
 
         'Controllo presenza doppioni
         'trovaDoppioni
+        i = Lista_Collettori.Count
         For ii As Int16 = 0 To i - 1
-            ' The scan covers indices 0 to i - 1, which are as many entries as this call added.
+            ' The scan covers indices 0 to i - 1, the whole list including entries passed in.
             ' Maker and code are compared ignoring case.
             For jj As Int16 = 0 To i - 1
                 If ii <> jj Then
@@ -223,14 +224,15 @@ Public Class clComputo
 
         'Controllo presenza doppioni
         'trovaDoppioni
+        i = Lista_Generatori.Count
         For ii As Int16 = 0 To i - 1
-            ' This match has no check that the partner's count is still above zero, so entries
-            ' already zeroed can match again.
+            ' A partner is matched only while its count is still above zero.
             For jj As Int16 = 0 To i - 1
                 If ii <> jj Then
                     'se trovo 2 gruppi elementi con uguale produttore e codice...
                     If Lista_Generatori(ii).Produttore.ToLower = Lista_Generatori(jj).Produttore.ToLower And
-                        Lista_Generatori(ii).Codice.ToLower = Lista_Generatori(jj).Codice.ToLower Then
+                        Lista_Generatori(ii).Codice.ToLower = Lista_Generatori(jj).Codice.ToLower And
+                        Lista_Generatori(jj).QuantiElementi > 0 Then
                         'aggiungo quelli più piccoli al più grande
                         Lista_Generatori(ii).QuantiElementi = Lista_Generatori(ii).QuantiElementi + Lista_Generatori(jj).QuantiElementi
                         'azzero quello più piccolo in maniera da poterlo rimuovere dopo(devo togliere dalla lista solo quelli che hanno 0 n° pezzi).
@@ -283,6 +285,7 @@ Public Class clComputo
 
         'Controllo presenza doppioni
         'trovaDoppioni
+        i = Lista_Radiatori.Count
         For ii As Int16 = 0 To i - 1
             ' When entries merge, the survivor keeps its own Qn, n, water volume, loss and flow.
             ' Those values from the absorbed entries are dropped.
@@ -345,6 +348,7 @@ Public Class clComputo
 
         'Controllo presenza doppioni
         'trovaDoppioni
+        i = Lista_VentilConvettori.Count
         For ii As Int16 = 0 To i - 1
             ' The survivor keeps its own rating, volume, loss and flow. Only the count is added
             ' up.
@@ -424,6 +428,7 @@ Public Class clComputo
 
         'Controllo presenza doppioni
         'trovaDoppioni
+        i = Lista_Pannelli.Count
         For ii As Int16 = 0 To i - 1
             ' Maker, model and code are compared ignoring case.
             For jj As Int16 = 0 To i - 1
@@ -637,13 +642,14 @@ Public Class clComputo
                     ' An emitter with an empty GUID_Locale is not traced and adds no slot.
                     If idComponAttuale <> "" Then
 
+                        NomeLocale = ""
                         NomeLocale = Impianto.collLocali.Find(idComponAttuale).NomeLocale
 
                         ' Inside the With block this is the link of collOggetti(I), the emitter
                         ' itself, where the walk starts.
                         NextLink = .istanzaDisegno.Link
 
-                        ThisLink = -1
+                        ThisLink = I
 
                         Do
 
@@ -662,7 +668,7 @@ Public Class clComputo
 
                                 ' ThisLink is the last object on the chain before the manifold, so
                                 ' the loss, the flow and the GUID recorded are those of that
-                                ' object, not of the emitter at I.
+                                ' object, which is the emitter at I only when it links directly.
                                 perdite(nYLOCALI) = Impianto.collOggetti.Item(ThisLink).istanzaCalcolo.PerditaTot
 
                                 portata(nYLOCALI) = Impianto.collOggetti.Item(ThisLink).istanzaCalcolo.Portata
@@ -688,7 +694,7 @@ Public Class clComputo
 
                                 If ThisLink <> -1 Then
                                     ' Objects are only checked for a zero loss after the first
-                                    ' step, because ThisLink is -1 until then.
+                                    ' step, once ThisLink holds a link from the chain.
                                     If Impianto.collOggetti(ThisLink).istanzaCalcolo.PerditaTot = 0 Then
                                         Exit Do
                                     End If
@@ -723,11 +729,12 @@ nextoggetto:
 
                     If idComponAttuale <> "" Then
 
+                        NomeLocale = ""
                         NomeLocale = Impianto.collLocali.Find(idComponAttuale).NomeLocale
 
                         NextLink = .istanzaDisegno.Link
 
-                        ThisLink = -1
+                        ThisLink = I
 
                         Do
 
@@ -793,11 +800,12 @@ nextoggetto2:
 
                     If idComponAttuale <> "" Then
 
+                        NomeLocale = ""
                         NomeLocale = Impianto.collLocali.Find(idComponAttuale).NomeLocale
 
                         NextLink = .istanzaDisegno.Link
 
-                        ThisLink = -1
+                        ThisLink = I
 
                         Do
 
