@@ -101,7 +101,10 @@ Public Class clCurva
             connection = clHelperDBSqlCE.getConnection
             daChiudere = True
         End If
-        If (_id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken) Then Return 0
+        If (_id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken) Then
+            If daChiudere AndAlso connection IsNot Nothing Then connection.Close()
+            Return 0
+        End If
 
         Using cmd As SqlCeCommand = connection.CreateCommand
             Try
@@ -403,6 +406,7 @@ Public Class clCurva
                         ' scale before MaggiorazioneCaratteri.
                         Dim cm As Double = tx.Sections.GetItem().Format.PageSize.Width
                         Dim imcm As Double = img.Width * 0.026458
+                        img.Dispose()
                         Dim ff As Double = (0.3 * (cm * 0.0254)) / imcm
 
 
@@ -471,8 +475,8 @@ Public Class clCurva
         Next
         ' The output name is fixed, so each call overwrites the previous sheet.
         Dim ModelloStampato As String = System.IO.Path.Combine(Strumenti.Programma.Folder_Temp2(), "Curva.doc")
-        GestoreTxtControl.SalvaFile(tx, ModelloStampato)
         StampaGenerica.AggiungiPieDiPagina(tx, False, False, Nothing)
+        GestoreTxtControl.SalvaFile(tx, ModelloStampato)
         Return ModelloStampato
 
     End Function
