@@ -48,12 +48,13 @@ Public Class clCollezioneRadiatori
                 ' only " ASC" or " DESC" ever reaches the SQL text.
                 Dim direzione As String = If(UCase(Trim(ordine)) = "DESC", " DESC", " ASC")
                 cmd.CommandText &= String.Format(" ORDER BY Marca {0},modello {0}, Qn {0}", direzione)
-                Dim reader As SqlCeDataReader = cmd.ExecuteReader
-                While reader.Read
-                    Dim radiatore As New clRadiatore
-                    radiatore.readDataFromRecord(reader)
-                    Me.Add(radiatore)
-                End While
+                Using reader As SqlCeDataReader = cmd.ExecuteReader
+                    While reader.Read
+                        Dim radiatore As New clRadiatore
+                        radiatore.readDataFromRecord(reader)
+                        Me.Add(radiatore)
+                    End While
+                End Using
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
             Finally
@@ -149,6 +150,7 @@ End Class
             closeConnection = True
         End If
         If _id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then
+            If closeConnection AndAlso connection IsNot Nothing Then connection.Close()
             Return 0
         End If
         Using cmd As SqlCeCommand = connection.CreateCommand
@@ -419,6 +421,7 @@ End Class
                         ' The scale is inversely proportional to the image's pixel width, so
                         ' an image twice as wide is inserted at half the percentage.
                         Dim percentuale As Double = 100 * (0.3 * (larghezzaPagina_Inch * 0.0254) / larghezzaImmagine_Inch) * GestoreTxtControl.MaggiorazioneCaratteri
+                        img.Dispose()
                         GestoreTxtControl.InserisciImmagine(TxTc, file_immagine, True, CInt(percentuale), CInt(percentuale))
                     End If
                 Case "DescrizioneRubinetti".ToUpper
@@ -448,8 +451,9 @@ End Class
             End Select
         Next
         Stampa = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "Rubinetto.doc")
-        GestoreTxtControl.SalvaFile(TxTc, Stampa)
         StampaGenerica.AggiungiPieDiPagina(TxTc, False, False, Nothing)
+        GestoreTxtControl.SalvaFile(TxTc, Stampa)
+        TxTc.Dispose()
     End Function
 
     ''' <summary>
