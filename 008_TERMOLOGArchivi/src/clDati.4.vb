@@ -169,7 +169,7 @@ Partial Public Class clDati
 
                     ' Classificazione 9 gets 90 for both FIil and FIie; every other classification
                     ' gets 50.
-                    If (dr.Item("Classificazione") = 9) Then
+                    If (Not dr.Item("Classificazione") Is DBNull.Value AndAlso dr.Item("Classificazione") = 9) Then
                         .FIil = 90
                         .FIie = 90
                     Else
