@@ -106,7 +106,7 @@ Partial Public Class clDati
 
                 ' Classification 9 gets 90 for both values; every other classification gets
                 ' 50.
-                If rd("Classificazione") = 9 Then 'ambiente servizio
+                If Not rd("Classificazione") Is DBNull.Value AndAlso rd("Classificazione") = 9 Then 'ambiente servizio
                     z.FIil = 90
                     z.FIie = 90
                 Else
@@ -127,6 +127,7 @@ Partial Public Class clDati
             Dim ni As Integer
 
             While rd2.Read()
+                If Not dicZone.ContainsKey(rd2.Item("idzona")) Then Continue While
                 ni = dicZone(rd2.Item("idzona"))
 
                 q = progettoCorrente.IstanzaProprieta.gb_Zone(ni)
@@ -152,6 +153,7 @@ Partial Public Class clDati
             rd2 = cmd.ExecuteReader()
             If Not rd2.IsClosed Then
                 While rd2.Read()
+                    If Not dicZone.ContainsKey(rd2.Item("idzona")) Then Continue While
                     ' nz holds the previous row's idzona and is 0 until the first room is
                     ' read. ni still points to the previous zone here, so the trim must run
                     ' before ni is reassigned below.
