@@ -246,10 +246,9 @@ Public Class clFattoriDiConversione
     ''' property at its current value.
     ''' </summary>
     Sub ReadXml(reader As System.Xml.XmlReader)
-        ' With On Error Resume Next, any exception moves on to the next statement. A bad element
-        ' therefore does not stop the read, and the properties after it may keep their previous
-        ' values.
-        On Error Resume Next
+        ' Any exception raised while reading is passed to the caller, so a bad element stops the
+        ' read instead of leaving the properties after it at their previous values.
+        On Error GoTo 0
         ' If the reader is not on this start element, nothing is read and the reader is not moved.
         If reader.Name = "clFattoriDiConversione" Then
             reader.ReadStartElement("clFattoriDiConversione")
@@ -315,7 +314,7 @@ Public Class clFattoriDiConversione
             If reader.Name = "fp_El_Coge_AFontiRinnovabili_Exp" Then fp_El_Coge_Exp = CSng(Val(reader.ReadElementString("fp_El_Coge_AFontiRinnovabili_Exp")))
             If reader.Name = "fp_El_Coge_AFontiNONRinnovabili_Exp" Then reader.ReadElementString("fp_El_Coge_AFontiNONRinnovabili_Exp")
             ' This expects the closing tag next. Any unexpected element left before it raises an
-            ' error that On Error Resume Next hides.
+            ' error that reaches the caller.
             reader.ReadEndElement()
         End If
     End Sub
