@@ -14,7 +14,7 @@ Public Class clFileXML_ULimite_Legge90
     Public Shared Function DataDiscriminante_PerColonnaLimiti(ByVal progettoCorrente As clProgetto) As Date
         On Error Resume Next
         If progettoCorrente Is Nothing Then
-            Return CDate("31/12/2020")
+            Return New Date(2020, 12, 31)
         End If
 
         'data dalla quale entrano in vigore i limiti legge 90 del 2016
@@ -24,20 +24,20 @@ Public Class clFileXML_ULimite_Legge90
                 ' Public new buildings: 31/12/2016 in Emilia-Romagna, 31/12/2018 elsewhere.
                 ' Private new buildings move each date two years later.
                 If progettoCorrente.IsEmiliaRomagna Then
-                    Return CDate("31/12/2016")
+                    Return New Date(2016, 12, 31)
                 Else
-                    Return CDate("31/12/2018")
+                    Return New Date(2018, 12, 31)
                 End If
             Else
                 If progettoCorrente.IsEmiliaRomagna Then
-                    Return CDate("31/12/2018")
+                    Return New Date(2018, 12, 31)
                 Else
-                    Return CDate("31/12/2020")
+                    Return New Date(2020, 12, 31)
                 End If
             End If
         Else
             ' Renovations use 31/12/2020 whatever the region or building type.
-            Return CDate("31/12/2020")
+            Return New Date(2020, 12, 31)
         End If
     End Function
 

@@ -482,9 +482,8 @@ fine:
         End If
 
         If LavoroSuArchivioGenerale Then
-            ' The string is turned into a Date with the current culture, which must read the day
-            ' before the month. The date passed is 15 June of Anno.
-            Dim d As Date = "15/06/" & Me.Anno
+            ' The date passed is 15 June of Anno.
+            Dim d As Date = DateSerial(CInt(Me.Anno), 6, 15)
             Call ulim.E_UnaStruttura_Archivio(d, Me.IndiceZonaComune, "Detrazioni superbonus")
         Else
             Call ulim.E_UnaStruttura_Relazione(Archivi.ClGlobal.prog, Archivi.ClGlobal.prog.DataDIA, "Detrazioni superbonus")
@@ -525,7 +524,7 @@ fine:
 
         ulim.Verso = Archivi.ClGlobal.VERSO_DaStringaAEnum(Me.VersoDispersione)
         If LavoroSuArchivioGenerale Then
-            Dim d As Date = "15/06/" & Me.Anno
+            Dim d As Date = DateSerial(CInt(Me.Anno), 6, 15)
             Call ulim.E_UnaStruttura_Archivio(d, Me.IndiceZonaComune, LimitiENormative.GETNomeXML_DaTesto(Me.Limiti))
         Else
             Call ulim.E_UnaStruttura_Relazione(Archivi.ClGlobal.prog, Archivi.ClGlobal.prog.DataDIA, "")

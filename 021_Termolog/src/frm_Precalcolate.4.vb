@@ -305,7 +305,7 @@ Partial Public Class frm_Precalcolate
             If LavoroSuArchivio Then
                 ' Only the year comes from the form. The limit is always looked up as at 15 June
                 ' of that year.
-                Dim ddia As Date = CDate("15/06/" & cmbAnno.Text)
+                Dim ddia As Date = DateSerial(CInt(cmbAnno.Text), 6, 15)
 
                 ' With no rule set chosen, no archive limit is loaded before the calculation.
                 If cmbLimiti.Text <> "" Then

@@ -410,9 +410,8 @@ Partial Public Class frm_Progetta
         If LavoroSuArchivioGenerale = True Then
 
             Dim D As Date
-            ' Mid-June of the selected year is the reference date. The string is built day first,
-            ' and CDate parses it with the current culture.
-            D = CDate("15/06/" & cmbAnno.Text)
+            ' Mid-June of the selected year is the reference date.
+            D = DateSerial(CInt(cmbAnno.Text), 6, 15)
 
             ' Archive mode selects the limits by the common-zone index and by the XML name derived
             ' from the chosen limits text.

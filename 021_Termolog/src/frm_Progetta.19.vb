@@ -77,7 +77,7 @@ Partial Public Class frm_Progetta
         If LavoroSuArchivioGenerale Then
             ' In the general archive the reference date is 15 June of the year in cmbAnno; in a
             ' project, the project's DataDIA is used instead.
-            Dim d As Date = "15/06/" & cmbAnno.Text
+            Dim d As Date = DateSerial(CInt(cmbAnno.Text), 6, 15)
             _limite.E_UnaStruttura_Archivio(d, p_IndiceZonaComune, "Detrazioni superbonus")
         Else
 

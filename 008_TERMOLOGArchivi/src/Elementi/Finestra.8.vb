@@ -202,7 +202,7 @@ Namespace Elementi
             If LavoroSuArchivio Then
 
                 ' Archive work looks up the limit on a fixed day within the year of the structure.
-                Dim data As DateTime = "15/06/" & Anno_Struttura
+                Dim data As DateTime = DateSerial(Anno_Struttura, 6, 15)
                 uLimit.E_UnaStruttura_Archivio(data, IndiceZona_Struttura, LimitiENormative.GETNomeXML_DaTesto(Limiti_Archivio))
 
             Else

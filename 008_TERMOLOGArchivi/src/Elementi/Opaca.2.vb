@@ -829,9 +829,8 @@ salta:
 
             If LavoroSuArchivio Then
 
-                ' The reference date is 15 June of Anno_Struttura, built as a day-first string, so
-                ' CDate relies on the current culture reading dd/MM.
-                ulim.E_UnaStruttura_Archivio(CDate("15/06/" & Anno_Struttura), Me.IndiceZona_Struttura, LimitiENormative.GETNomeXML_DaTesto(Me.Limiti_Archivio))
+                ' The reference date is 15 June of Anno_Struttura.
+                ulim.E_UnaStruttura_Archivio(DateSerial(Anno_Struttura, 6, 15), Me.IndiceZona_Struttura, LimitiENormative.GETNomeXML_DaTesto(Me.Limiti_Archivio))
 
 
             Else

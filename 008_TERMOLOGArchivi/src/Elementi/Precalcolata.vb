@@ -1078,9 +1078,8 @@ Namespace Elementi
 			_ULimiteStruttura.Verso = ClGlobal.VERSO_DaStringaAEnum(Me.DisperdeVerso)
 
 			If Me.LavoroSuArchivio Then
-				' The string is parsed with the current culture, which must read day before month.
 				' 15 June of the stored year is the reference date for the archive limits.
-				Dim _datainizio As Date = CDate("15/06/" & Me.Anno_Struttura)
+				Dim _datainizio As Date = DateSerial(Me.Anno_Struttura, 6, 15)
 
 				_ULimiteStruttura.E_UnaStruttura_Archivio(_datainizio, Me.IndiceZona_Struttura, LimitiENormative.GETNomeXML_DaTesto(Me.Limiti_Archivio))
             Else
@@ -1164,7 +1163,7 @@ Namespace Elementi
 
 			Dim U_limite As Double
 			If Me.LavoroSuArchivio Then
-				Dim _datainizio As Date = CDate("15/06/" & Me.Anno_Struttura)
+				Dim _datainizio As Date = DateSerial(Me.Anno_Struttura, 6, 15)
 
 				_ULimiteStruttura.E_UnaStruttura_Archivio(_datainizio, Me.IndiceZona_Struttura, LimitiENormative.GETNomeXML_DaTesto(Me.Limiti_Archivio))
 			Else
