@@ -750,11 +750,11 @@ Public Class clGeneratoreBase_XML
             writer.WriteElementString(c_DESCRIZIONE, Descrizione)
         End If
 
-        If Marca <> "" Then
+        If Marca IsNot Nothing Then
             writer.WriteElementString(c_MARCA, Marca)
         End If
 
-        If Modello <> "" Then
+        If Modello IsNot Nothing Then
             writer.WriteElementString(c_MODELLO, Modello)
         End If
 
@@ -815,9 +815,7 @@ Public Class clGeneratoreBase_XML
         If Ubicazione <> Nothing Then
             writer.WriteElementString(c_UBICAZIONE, CStr(Ubicazione))
         End If
-        If Locked = True Then
-            writer.WriteElementString(c_BOOL_LOCKED, Str(Locked))
-        End If
+        writer.WriteElementString(c_BOOL_LOCKED, Str(Locked))
 
     End Sub
 
