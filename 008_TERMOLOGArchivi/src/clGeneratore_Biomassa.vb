@@ -552,11 +552,11 @@ Public Class clGeneratore_Biomassa
         If Teta_gn_test_Pint <> 0.0# Then writer.WriteElementString("Teta_gn_test_Pint", Str(Teta_gn_test_Pint))
         If (f_cor_Pint <> 0.0#) Then writer.WriteElementString("f_cor_Pint", Str(f_cor_Pint))
         If Fi_gn_l_P0 <> 0 Then writer.WriteElementString("Fi_gn_l_P0", Str(Fi_gn_l_P0))
-        If cmbUbicazioneGeneratore <> 0 Then writer.WriteElementString("cmbUbicazioneGeneratore", Str(cmbUbicazioneGeneratore))
+        writer.WriteElementString("cmbUbicazioneGeneratore", Str(cmbUbicazioneGeneratore))
         If b_gn <> 0 Then writer.WriteElementString("b_gn", Str(b_gn))
         If Teta_a_gn <> 0 Then writer.WriteElementString("Teta_a_gn", Str(Teta_a_gn))
         If boolTeta_a_gn_Imposto Then writer.WriteElementString("boolTeta_a_gn_Imposto", Str(boolTeta_a_gn_Imposto))
-        If RadioBruciatoreAtmosferico Then writer.WriteElementString("RadioBruciatoreAtmosferico", RadioBruciatoreAtmosferico)
+        writer.WriteElementString("RadioBruciatoreAtmosferico", RadioBruciatoreAtmosferico)
         If W_aux_P0 <> 0 Then writer.WriteElementString("W_aux_P0", Str(W_aux_P0))
         If W_aux_Pn <> 0 Then writer.WriteElementString("W_aux_Pn", Str(W_aux_Pn))
         If W_aux_Pint <> 0 Then writer.WriteElementString("W_aux_Pint", Str(W_aux_Pint))
@@ -606,7 +606,7 @@ Public Class clGeneratore_Biomassa
         If B3_RendimentoSistemaElettricoNaevlarix <> 0 Then writer.WriteElementString("B3_RendimentoSistemaElettricoNaevlarix", Str(B3_RendimentoSistemaElettricoNaevlarix))
 
 
-        If RadioCircolazionePermanente Then writer.WriteElementString("RadioCircolazionePermanente", RadioCircolazionePermanente)
+        writer.WriteElementString("RadioCircolazionePermanente", RadioCircolazionePermanente)
         If cmbTipoGeneratorePerPeso <> 0 Then writer.WriteElementString("cmbTipoGeneratorePerPeso", Str(cmbTipoGeneratorePerPeso))
         If cmbTipoGeneratorePerditeCamino <> 0 Then writer.WriteElementString("cmbTipoGeneratorePerditeCamino", Str(cmbTipoGeneratorePerditeCamino))
         If cmbInstallazioneGeneratore <> 0 Then writer.WriteElementString("cmbInstallazioneGeneratore", Str(cmbInstallazioneGeneratore))
@@ -971,9 +971,9 @@ Public Class clGeneratore_Biomassa
                 ' All three auxiliary loads and the base value use the rated power Fi_gn_Pn_Semp.
                 ' Fi_gn_Pn_SempW only feeds Fi_gn_Pint_SempW.
                 Dim potenza_gen As Double = Fi_gn_Pn_Semp
-                If sovrascrivi Or Waux_Pn_Semp <= 0.0# Then Waux_Pn_Semp = Calcola_Waux_Pn_Semplificato(potenza_gen, boolGeneratoreACQUA(cmbTipoGeneratore), cmbTipoGeneratore, boolConVentilatore_Semp)
-                If sovrascrivi Or Waux_Pint_Semp <= 0.0# Then Waux_Pint_Semp = Calcola_Waux_Pint_Semplificato(potenza_gen, boolGeneratoreACQUA(cmbTipoGeneratore), cmbTipoGeneratore, boolConVentilatore_Semp)
-                If sovrascrivi Or Waux_P0_Semp <= 0.0# Then Waux_P0_Semp = Calcola_Waux_P0_Semplificato(potenza_gen, boolGeneratoreACQUA(cmbTipoGeneratore), cmbTipoGeneratore, boolConVentilatore_Semp)
+                If sovrascrivi Or Waux_Pn_Semp <= 0.0# Then Waux_Pn_Semp = Calcola_Waux_Pn_Semplificato(potenza_gen * 1000.0#, boolGeneratoreACQUA(cmbTipoGeneratore), cmbTipoGeneratore, boolConVentilatore_Semp)
+                If sovrascrivi Or Waux_Pint_Semp <= 0.0# Then Waux_Pint_Semp = Calcola_Waux_Pint_Semplificato(potenza_gen * 1000.0#, boolGeneratoreACQUA(cmbTipoGeneratore), cmbTipoGeneratore, boolConVentilatore_Semp)
+                If sovrascrivi Or Waux_P0_Semp <= 0.0# Then Waux_P0_Semp = Calcola_Waux_P0_Semplificato(potenza_gen * 1000.0#, boolGeneratoreACQUA(cmbTipoGeneratore), cmbTipoGeneratore, boolConVentilatore_Semp)
                 ' Only type 1 makes the base value depend on power. The other types get fixed
                 ' values.
                 If sovrascrivi Or ValoreBase_Semp <= 0.0# Then ValoreBase_Semp = AggiornaValoreBase_Semplificato(cmbTipoGeneratore, potenza_gen)
