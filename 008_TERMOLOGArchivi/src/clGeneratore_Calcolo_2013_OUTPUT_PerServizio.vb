@@ -178,6 +178,7 @@ Public Class clGeneratore_Calcolo_2013_OUTPUT_PerServizio
         On Error Resume Next
 
         B3_HoCalcolatoMultiStadio = False
+        Eta_gn = 0
         Fcu_Pint = 0
         EER_20 = 0
         EER_15 = 0
@@ -233,6 +234,7 @@ Public Class clGeneratore_Calcolo_2013_OUTPUT_PerServizio
         Array.Clear(tgn_ON, 0, 12)
         Array.Clear(tgn_OFF, 0, 12)
 
+        Array.Clear(Teta_gnUtilizzato, 0, 12)
         Array.Clear(Eta_gn_Pn_cor, 0, 12)
         Array.Clear(Fi_gn_l_Pn_cor, 0, 12)
         Array.Clear(Eta_gn_Pint_cor, 0, 12)
