@@ -191,8 +191,8 @@ Public Class clGeneratore_DB
 
         Using cmdSQL2 As SqlCeCommand = connection.CreateCommand
             cmdSQL2.CommandText = cmdText
-            cmdSQL2.ExecuteNonQuery()
-            If nuovo Then 'è nuovo
+            Dim righe As Integer = cmdSQL2.ExecuteNonQuery()
+            If nuovo AndAlso righe > 0 Then 'è nuovo
                 'recupera l'ID appena inserito.
                 cmdSQL2.CommandText = "SELECT @@IDENTITY"
                 ID = cmdSQL2.ExecuteScalar
