@@ -183,6 +183,8 @@ Imports TERMOLOG.strumenti
 
         MyBase.SalvaXML(GUID_XML)
 
+        On Error GoTo 0
+
         Dim NomeFile As String = clGeneratoreBase_XML.NomeFileXMLGeneratore(Me.folderTemp, GUID_XML)
 
         ' With append False, whatever is at this path is replaced in full.
