@@ -1113,7 +1113,7 @@ Public Class clGeneratore_Gas_CombustibileFossile
 
         If B3_Eta30 <> 0 Then writer.WriteElementString("B3_Eta30", Str(B3_Eta30))
         If B3_Eta100 <> 0 Then writer.WriteElementString("B3_Eta100", Str(B3_Eta100))
-        If B3_Eta_Locked <> 0 Then writer.WriteElementString("B3_Eta_Locked", Str(B3_Eta_Locked))
+        writer.WriteElementString("B3_Eta_Locked", Str(B3_Eta_Locked))
 
         If TemperaturaMandataProgetto <> 0 Then writer.WriteElementString("TemperaturaMandataProgetto", Str(TemperaturaMandataProgetto))
         If TemperaturaRitornoProgetto <> 0 Then writer.WriteElementString("TemperaturaRitornoProgetto", Str(TemperaturaRitornoProgetto))
@@ -1125,7 +1125,7 @@ Public Class clGeneratore_Gas_CombustibileFossile
 
         If cmbTipoGen_B3_AriaCalda <> 0 Then writer.WriteElementString("cmbTipoGen_B3_AriaCalda", Str(cmbTipoGen_B3_AriaCalda))
 
-        If RadioAGas_PompaCalore Then writer.WriteElementString("RadioAGas_PompaCalore", RadioAGas_PompaCalore)
+        writer.WriteElementString("RadioAGas_PompaCalore", RadioAGas_PompaCalore)
         If cmbTipoScambio_PompaCalore <> 0 Then writer.WriteElementString("cmbTipoScambio_PompaCalore", Str(cmbTipoScambio_PompaCalore))
         If TempEvaporatore_PompaCalore <> 0 Then writer.WriteElementString("TempEvaporatore_PompaCalore", Str(TempEvaporatore_PompaCalore))
         If Pn_PompaCalore <> 0 Then writer.WriteElementString("Pn_PompaCalore", Str(Pn_PompaCalore))
