@@ -126,6 +126,7 @@ Public Class clHelperDBSqlCE
         ' Verify.
         Dim DB As New SqlCeEngine(String.Format("Data Source={0};Persist Security Info=False;SSCE:Max Buffer Size=131072", nomedb))
         Dim ret As Boolean = DB.Verify
+        DB.Dispose()
         If Not ret Then
             LogWriter.Log.WriteMessage("TEST ARCHIVIO SDF KO: " & nomedb, TraceEventType.Error)
         End If
@@ -277,13 +278,14 @@ Public Class clHelperDBSqlCE
                 ' Unlike the table, campo is inserted unquoted and unescaped, so it must already
                 ' be a valid column expression.
                 cmd.CommandText = String.Format("SELECT {0} FROM [{1}] WHERE {0} IS NOT NULL", campo, Replace(tabella, "]", "]]"))
-                Dim ReaderTable As SqlCeDataReader = cmd.ExecuteReader
+                Using ReaderTable As SqlCeDataReader = cmd.ExecuteReader
                 While ReaderTable.Read
                     ' GetString needs a string column. Any other type raises an exception that is
                     ' logged, and the list keeps the rows read before it.
                     Lista.Add(ReaderTable.GetString(0))
                 End While
                 ReaderTable.Close()
+                End Using
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
             Finally

@@ -3,6 +3,7 @@ Imports Mono.Data.Sqlite
 
 Namespace System.Data.SqlServerCe
     Public NotInheritable Class SqlCeEngine
+        Implements IDisposable
 
         Private ReadOnly LocalConnectionString As String
 
@@ -42,6 +43,10 @@ Namespace System.Data.SqlServerCe
                     cmd.ExecuteNonQuery()
                 End Using
             End Using
+        End Sub
+
+        ''' <summary>Each call opens and closes its own connection, so nothing is left to release.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 End Namespace
