@@ -336,6 +336,7 @@ Public Class clImpianto2
         collLivelli.Clear()
         TempEsternaProgetto = 0
         LivelloCorrente = Nothing
+        If NomeFileTemp = "" Then NomeFileTemp = NomeXMLImpianto
         NomeXMLImpianto = ""
 
         Dim impiantoFileInfo = New IO.FileInfo(IIf(NomeFileTemp = "", NomeXMLImpianto, NomeFileTemp))
@@ -614,6 +615,8 @@ Public Class clImpianto2
                     pp.codice = "Rub"
                 Case clClasseBase.E_TIPO_OGGETTO.VALVOLA
                     pp.codice = "V"
+                Case clClasseBase.E_TIPO_OGGETTO.MONTANTE
+                    pp.codice = "M"
                 Case clClasseBase.E_TIPO_OGGETTO.PANNELLO
                     pp.codice = "P"
                     pPannello = DirectCast(pp, clPannello)
@@ -832,7 +835,7 @@ Public Class clImpianto2
             Impianto_Provincia = ""
         End If
         If reader.Name = "p_Impianto_CAP" Then
-            Impianto_CAP = Val(reader.ReadElementString("p_Impianto_CAP"))
+            Impianto_CAP = reader.ReadElementString("p_Impianto_CAP")
         Else
             Impianto_CAP = ""
         End If
@@ -869,7 +872,7 @@ Public Class clImpianto2
         If reader.Name = "tens" Then
             TensioneSpline = CSng(Val(reader.ReadElementString()))
         Else
-            TensioneSpline = 0.05
+            TensioneSpline = 0.5F
         End If
         ' WriteXml writes "ines" and "spl" only when they are True, so their absence means False.
         If reader.Name = "ines" Then
@@ -1126,6 +1129,7 @@ Public Class clImpianto2
         While reader.Name = "Oggetto"
             ReDim Preserve IndiciOggetti_VelocitaTubi(i)
             IndiciOggetti_VelocitaTubi(i) = reader.ReadElementString("Oggetto")
+            i += 1
         End While
 
         i = 0
@@ -1133,6 +1137,7 @@ Public Class clImpianto2
         While reader.Name = "Velocita"
             ReDim Preserve VelocitaOggetti_VelocitaTubi(i)
             VelocitaOggetti_VelocitaTubi(i) = reader.ReadElementString("Velocita")
+            i += 1
         End While
 
 
@@ -1363,12 +1368,12 @@ Public Class clImpianto2
         writer.WriteElementString("VelocitaMaxCalcolata", VelocitaMaxCalcolata)
         writer.WriteElementString("VelocitaMinCalcolata", VelocitaMinCalcolata)
         If IndiciOggetti_VelocitaTubi IsNot Nothing Then
-            For i As Short = 0 To CShort(UBound(IndiciOggetti_VelocitaTubi) - 1)
+            For i As Short = 0 To CShort(UBound(IndiciOggetti_VelocitaTubi))
                 writer.WriteElementString("Oggetto", IndiciOggetti_VelocitaTubi(i))
             Next
         End If
         If VelocitaOggetti_VelocitaTubi IsNot Nothing Then
-            For i As Short = 0 To CShort(UBound(VelocitaOggetti_VelocitaTubi) - 1)
+            For i As Short = 0 To CShort(UBound(VelocitaOggetti_VelocitaTubi))
                 writer.WriteElementString("Velocita", VelocitaOggetti_VelocitaTubi(i))
             Next
         End If
