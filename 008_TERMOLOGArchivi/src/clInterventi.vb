@@ -196,6 +196,9 @@ Public Class clInterventi
             If IsolamentoCopertureZNR Then
                 Costo += IsolamentoCopertureZNR_Costo
             End If
+            If IsolamentoOpacheZNR Then
+                Costo += IsolamentoOpacheZNR_Costo
+            End If
             Return Costo
         End Get
     End Property
