@@ -51,16 +51,17 @@ Public Class clLimiti_EmiliaRomagna
     End Function
 
     ''' <summary>
-    ''' Overwrites the file, and every error is skipped without being reported.
+    ''' Overwrites the file. Errors are passed on to the caller.
     ''' </summary>
     Sub Salva()
-        On Error Resume Next
-
         Dim sw As New IO.StreamWriter(_pathFileXML)
-        Dim writer As New Xml.XmlTextWriter(sw)
-        WriteXml(writer)
-        writer.Close()
-        sw.Close()
+        Try
+            Dim writer As New Xml.XmlTextWriter(sw)
+            WriteXml(writer)
+            writer.Close()
+        Finally
+            sw.Close()
+        End Try
     End Sub
 
 
