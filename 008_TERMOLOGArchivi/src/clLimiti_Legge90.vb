@@ -35,8 +35,6 @@ Public Class clLimiti_Legge90
 
     Public Sub Salva()
 
-        On Error Resume Next
-
         ' An existing file is overwritten.
         Dim w As New System.IO.StreamWriter(_pathFileXML)
         Dim xmlw As New XmlTextWriter(w)
@@ -46,8 +44,6 @@ Public Class clLimiti_Legge90
     End Sub
     Public Sub Apri()
 
-        On Error Resume Next
-
         Dim f As New System.IO.FileInfo(_pathFileXML)
         ' With no file, collULimite stays empty and every lookup returns 0.
         If f.Exists = False Then
@@ -56,13 +52,16 @@ Public Class clLimiti_Legge90
 
         Dim r As New System.IO.StreamReader(_pathFileXML)
         Dim xmlr As New XmlTextReader(r)
-        ' External resources named in the file are not resolved.
-        xmlr.XmlResolver = Nothing
-        ' Rows are appended, not replaced. Calling Apri twice duplicates them, and lookups still
-        ' return the first match.
-        Me.ReadXml(xmlr)
-        xmlr.Close()
-        r.Close()
+        Try
+            ' External resources named in the file are not resolved.
+            xmlr.XmlResolver = Nothing
+            ' Rows are appended, not replaced. Calling Apri twice duplicates them, and lookups still
+            ' return the first match.
+            Me.ReadXml(xmlr)
+        Finally
+            xmlr.Close()
+            r.Close()
+        End Try
     End Sub
 
 
@@ -70,7 +69,6 @@ Public Class clLimiti_Legge90
         Return Nothing
     End Function
     Public Sub ReadXml(ByVal reader As XmlReader)
-        On Error Resume Next
 
         ' Skips any prolog up to the root "Limiti", and stops at end of file.
         While True
