@@ -95,7 +95,7 @@ Public Class clListaOggettiDisponibili
         Dim dr As SqlCeDataReader
         dr = cmd.ExecuteReader()
 
-        While (dr.Read)
+        While (dr IsNot Nothing AndAlso dr.Read)
 
             Dim marca As String = ""
             Dim modello As String = ""
@@ -555,7 +555,7 @@ Public Class clListaOggettiDisponibili
 
         dr = cmd.ExecuteReader()
         Dim listaelementagg As New List(Of clInfoBaseOggetto)
-        While (dr.Read)
+        While (dr IsNot Nothing AndAlso dr.Read)
             Dim elemento_agg As New clInfoBaseOggetto
 
             elemento_agg.idDB = dr("id")
