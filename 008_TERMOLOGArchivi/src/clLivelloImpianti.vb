@@ -130,6 +130,7 @@ Public Class clLivelloImpianti
     End Function
 End Class
 
+<Serializable()>
 Public Class clCollezioneLivelliImpianti
     Inherits List(Of clLivelloImpianti)
     Implements ICloneable
