@@ -84,11 +84,15 @@ Public Class clLocale11300
             ' The field order id, volume, area must match the indexes used when restoring.
             sb.Append(reader("idzona"))
             sb.Append(";")
-            v = CDbl(reader("volume"))
-            sb.Append(Str(v))
+            If IsDBNull(reader("volume")) = False Then
+                v = CDbl(reader("volume"))
+                sb.Append(Str(v))
+            End If
             sb.Append(";")
-            su = CDbl(reader("SupUtile"))
-            sb.Append(Str(su))
+            If IsDBNull(reader("SupUtile")) = False Then
+                su = CDbl(reader("SupUtile"))
+                sb.Append(Str(su))
+            End If
             sb.Append(";")
         End While
         IO.File.WriteAllText(nfz, sb.ToString)
@@ -107,11 +111,15 @@ Public Class clLocale11300
         While reader.Read
             sb.Append(reader("idlocale"))
             sb.Append(";")
-            v = CDbl(reader("volume"))
-            sb.Append(Str(v))
+            If IsDBNull(reader("volume")) = False Then
+                v = CDbl(reader("volume"))
+                sb.Append(Str(v))
+            End If
             sb.Append(";")
-            su = CDbl(reader("Sutile"))
-            sb.Append(Str(su))
+            If IsDBNull(reader("Sutile")) = False Then
+                su = CDbl(reader("Sutile"))
+                sb.Append(Str(su))
+            End If
             sb.Append(";")
         End While
         IO.File.WriteAllText(nfl, sb.ToString)
@@ -142,8 +150,9 @@ Public Class clLocale11300
                     comand.CommandText = sql
                     comand.Parameters.AddWithValue("@id", CInt(d(i)))
                     ' Val reads the period decimal written by Str and ignores its leading space.
-                    comand.Parameters.AddWithValue("@volume", Val(d(i + 1)))
-                    comand.Parameters.AddWithValue("@sutile", Val(d(i + 2)))
+                    ' An empty field stands for a null value.
+                    comand.Parameters.AddWithValue("@volume", If(d(i + 1).Trim = "", CObj(DBNull.Value), CObj(Val(d(i + 1)))))
+                    comand.Parameters.AddWithValue("@sutile", If(d(i + 2).Trim = "", CObj(DBNull.Value), CObj(Val(d(i + 2)))))
                     comand.ExecuteNonQuery()
                 End Using
             Next
@@ -158,8 +167,8 @@ Public Class clLocale11300
                 Using comand As SqlCeCommand = cl11300.connessioneDB.CreateCommand
                     comand.CommandText = sql
                     comand.Parameters.AddWithValue("@id", CInt(d(i)))
-                    comand.Parameters.AddWithValue("@volume", Val(d(i + 1)))
-                    comand.Parameters.AddWithValue("@sutile", Val(d(i + 2)))
+                    comand.Parameters.AddWithValue("@volume", If(d(i + 1).Trim = "", CObj(DBNull.Value), CObj(Val(d(i + 1)))))
+                    comand.Parameters.AddWithValue("@sutile", If(d(i + 2).Trim = "", CObj(DBNull.Value), CObj(Val(d(i + 2)))))
                     comand.ExecuteNonQuery()
                 End Using
             Next
