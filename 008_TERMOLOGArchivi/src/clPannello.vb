@@ -452,6 +452,7 @@ Imports WW.Math
         ' If connection is Nothing, the Not term is already True and OrElse short-circuits, so
         ' State is never read on Nothing.
         If Not (_id <> 0 AndAlso connection IsNot Nothing AndAlso connection.State <> ConnectionState.Closed) OrElse connection.State = ConnectionState.Broken Then
+            If chiudiConnessione AndAlso connection IsNot Nothing Then connection.Close()
             Return 0
         Else
             Using cmd As SqlCeCommand = connection.CreateCommand()
@@ -463,6 +464,7 @@ Imports WW.Math
                     reader.Close()
                 Catch ex As Exception
                     LogWriter.Log.WriteException(ex)
+                    idDB = 0
                 Finally
                     If chiudiConnessione Then connection.Close()
                 End Try
@@ -1008,8 +1010,9 @@ Imports WW.Math
 
         file = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "Emissione.doc")
 
-        GestoreTxtControl.SalvaFile(tc, file)
         StampaGenerica.AggiungiPieDiPagina(tc, False, False, Nothing)
+        GestoreTxtControl.SalvaFile(tc, file)
+        tc.Dispose()
         'ritorno il file di stampa
         Return file
     End Function
@@ -1614,22 +1617,20 @@ Imports WW.Math
         Dim dx0, dys As Double
         dx0 = pgUtente(pgUtente.Count - 1).X
         dys = pgUtente(pgUtente.Count - 1).Y
-        ' The loop always ends on its first pass. It returns unless vertex 0 coincides with the
-        ' last vertex within 0.0001.
-        For i As Integer = 0 To pgUtente.Count - 1
+        ' The loop returns when the last vertex coincides with an earlier vertex within 0.0001,
+        ' so a closed outline or one with a lead-in tail is left as it is.
+        For i As Integer = 0 To pgUtente.Count - 2
             Dim dx1 = pgUtente(i).X
             Dim dy1 = pgUtente(i).Y
             If Math.Abs(dx0 - dx1) < 0.0001 AndAlso Math.Abs(dys - dy1) < 0.0001 Then
-                Exit For
-            Else
                 Return
             End If
         Next
-        ' a questo punto il poligono e' chiuso
+        ' a questo punto il poligono e' aperto e va chiuso
         Dim px, py As WW.Math.Point2D
         px = pgUtente(0)
         py = pgUtente(pgUtente.Count - 1)
-        If Math.Abs(px.X - py.X) > 0.0001 OrElse Math.Abs(px.X - py.X) > 0.0001 Then
+        If Math.Abs(px.X - py.X) > 0.0001 OrElse Math.Abs(px.Y - py.Y) > 0.0001 Then
             pgUtente.Add(New WW.Math.Point2D(px.X, px.Y))
         End If
 
@@ -1650,6 +1651,8 @@ Imports WW.Math
         Dim pgTrattato As New WW.Math.Geometry.Polygon2D
         Dim pgUtenteSerpe As New WW.Math.Geometry.Polygon2D
         Dim passoPerDue As Double
+        ' A passo of 0 falls back to a strip width of 0.2.
+        If passo = 0 Then passo = 0.2
         passoPerDue = 2 * passo
 
         ControllaPoligono(pgUtente)
@@ -1670,8 +1673,6 @@ Imports WW.Math
         For i As Integer = 0 To pgUtente.Count - 1
             pgUtenteSerpe.Add(New WW.Math.Point2D(pgUtente(i).X, pgUtente(i).Y))
         Next
-        ' A passo of 0 falls back to a strip width of 0.2.
-        If passo = 0 Then passo = 0.2
         Dim pgShrink As WW.Math.Geometry.Polygon2D
         pgShrink = ShrinkaPoligono(padding, pgTrattato)
         Dim bounds As New List(Of WW.Math.Geometry.Segment2D)
@@ -1809,6 +1810,7 @@ Imports WW.Math
         Dim distanza As Double
         Dim spiazzando = False
         For j = 0 To Tubi.Count - 1
+            intersections.Clear()
             Dim jteta1, jteta2 As Integer
             For i As Integer = 0 To Tubi(j).PuntiMandata.Count - 1
                 If i = Tubi(j).PuntiMandata.Count - 1 Then
