@@ -143,7 +143,7 @@ Public Class clPannelloSerpentina
 
 		End If
 
-		If PuntiMandata.Count > 0 Then
+		If PuntiRitorno.Count > 0 Then
 
 			writer.WriteStartElement("Serpentina2")
 			writer.WriteElementString("p", Str(PuntiRitorno.Count))
@@ -329,13 +329,13 @@ Public Class clPannelloSerpentina
 
 		Dim p As New WW.Math.Point2D(x, y)
 
-		If Math.Abs(PuntiMandata(0).X - p.X) < prec AndAlso Math.Abs(PuntiMandata(0).Y - p.Y) < prec Then
+		If PuntiMandata.Count > 0 AndAlso Math.Abs(PuntiMandata(0).X - p.X) < prec AndAlso Math.Abs(PuntiMandata(0).Y - p.Y) < prec Then
 			mandata = True
 			PuntoSuINOUT = True
 			Exit Function
 		End If
 
-		If Math.Abs(PuntiRitorno(0).X - p.X) < prec AndAlso Math.Abs(PuntiRitorno(0).Y - p.Y) < prec Then
+		If PuntiRitorno.Count > 0 AndAlso Math.Abs(PuntiRitorno(0).X - p.X) < prec AndAlso Math.Abs(PuntiRitorno(0).Y - p.Y) < prec Then
 			mandata = False
 			PuntoSuINOUT = True
 			Exit Function
