@@ -350,8 +350,13 @@ Partial Public Class clPompaDiCalore
                 CopGuex = CopGuef1
             End If
         Else
-            CopGuexf1 = CopGuec1f1 + (Thetacx - Thetac1) / (Thetac2 - Thetac1) * (CopGuec2f1 - CopGuec1f1)
-            CopGuexf2 = CopGuec1f2 + (Thetacx - Thetac1) / (Thetac2 - Thetac1) * (CopGuec2f2 - CopGuec1f2)
+            If Math.Abs(Thetac2 - Thetac1) < 0.01 Then
+                CopGuexf1 = CopGuec1f1
+                CopGuexf2 = CopGuec1f2
+            Else
+                CopGuexf1 = CopGuec1f1 + (Thetacx - Thetac1) / (Thetac2 - Thetac1) * (CopGuec2f1 - CopGuec1f1)
+                CopGuexf2 = CopGuec1f2 + (Thetacx - Thetac1) / (Thetac2 - Thetac1) * (CopGuec2f2 - CopGuec1f2)
+            End If
             If Thetaf2 - Thetaf1 <> 0 Then
                 CopGuex = CopGuexf1 + (Thetafx - Thetaf1) / (Thetaf2 - Thetaf1) * (CopGuexf2 - CopGuexf1)
             Else
@@ -474,8 +479,10 @@ Partial Public Class clPompaDiCalore
                     If swrScrivi IsNot Nothing Then swrScrivi.WriteLine("Interpolazione endotermico")
                     If CR >= 0.7 Then
                         fcop = aCcEndo(0, 0) + (1 - aCcEndo(0, 0)) * (CR - 0.7) / (1 - 0.7)
-                    ElseIf CR < 0.7 And CR >= CaricoMinimoModulazione Then
-                        fcop = aCcEndo(1, 0) + (aCcEndo(0, 0) - aCcEndo(1, 0)) * (CR - CaricoMinimoModulazione) / (0.7 - CaricoMinimoModulazione)
+                    ElseIf CR < 0.7 And CR >= 0.5 Then
+                        fcop = aCcEndo(1, 0) + (aCcEndo(0, 0) - aCcEndo(1, 0)) * (CR - 0.5) / (0.7 - 0.5)
+                    ElseIf CaricoMinimoModulazione = 0.5 Then
+                        fcop = aCcEndo(2, 0)
                     Else
                         fcop = aCcEndo(2, 0) + (aCcEndo(1, 0) - aCcEndo(2, 0)) * (CR - CaricoMinimoModulazione) / (0.5 - CaricoMinimoModulazione)
                     End If
@@ -572,12 +579,12 @@ Partial Public Class clPompaDiCalore
         Dim FaseIniziale As Double = -Omega * TempoMinimo
         ' One time offset per month in seconds from the start of the year, e.g. 1468800 s = day
         ' 17.
-        Dim SecondiMese() As Double = {1468800, 4060800, 6480000, 9072000, 10800000, 13996800, 17107200, 19699200, 22291200, 24883200, 27475200, 29721600}
+        Dim SecondiMese() As Double = {1468800, 4060800, 6480000, 9072000, 11664000, 13996800, 17107200, 19699200, 22291200, 24883200, 27475200, 29721600}
         Dim TMax As Double = Temperatura_MediaMensile.Max()
         Dim TMin As Double = Temperatura_MediaMensile.Min()
         Dim TMedia As Double = (TMax + TMin) / 2
         ' With all months equal, Escursione is 0 and every month gets TMedia.
-        Dim Escursione As Double = TMax - TMin
+        Dim Escursione As Double = (TMax - TMin) / 2
         Dim Attenuazione As Double = Math.Sqrt(Math.Pow(1 + 1 / Rapporto, 2) + Math.Pow(1 / Rapporto, 2))
         Dim Smorzamento_z As Double = Math.Exp(-Smorzamento * Profondita)
         For Mese As Integer = 0 To 11
