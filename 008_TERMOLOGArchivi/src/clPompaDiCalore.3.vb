@@ -163,8 +163,8 @@ Partial Public Class clPompaDiCalore
 
             Dim hr, hrp, hrpcg, ausilib, ausilibx, ausilelx As Double
 
-            Dim tcaldainputpozzo As Boolean
-            Dim tfreddainputsorgente As Boolean
+            Dim tcaldainputpozzo As Boolean = False
+            Dim tfreddainputsorgente As Boolean = False
 
             For ftmc As Integer = 0 To TFredda.Count - 1
 
