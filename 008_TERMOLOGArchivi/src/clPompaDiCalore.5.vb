@@ -166,7 +166,8 @@ Partial Public Class clPompaDiCalore
         Dim fcueMax As Double = 0
 
         For Each coppia As KeyValuePair(Of Integer, Double) In t_bin_out
-            Dim binSommatoria As List(Of Double) = bincorrente_(coppia.Key)
+            Dim binSommatoria As List(Of Double) = Nothing
+            If Not bincorrente_.TryGetValue(coppia.Key, binSommatoria) Then binSommatoria = New List(Of Double)
             Dim qhbinnetto As Double
             If binACS Is Nothing Then
                 qhbinnetto = coppia.Value
@@ -206,6 +207,8 @@ Partial Public Class clPompaDiCalore
                         'se pozzo caldo è senza accumulo NON definito
 
                         'ThetaWidxBin è funzione del bin
+                        fcueMax = 0
+                        ThetaWidx = 0
                         For ni_w = 0 To ZR_Qhrmese.GetUpperBound(1)
                             'calcolati i parametri termodinamici e di scambio termico vediamo i ventilconvettori/corpi scaldanti in sistemi a bassa temperatura:
                             '"DeltaThetaEdesIdxZona", quindi t_aria_pc-theta_a, si trova dall'aver invertito la 8339 e la 8349
@@ -231,11 +234,10 @@ Partial Public Class clPompaDiCalore
 
                             If Not swrScrivi Is Nothing Then swrScrivi.WriteLine("")
 
-                            ' fcueMax holds the highest thetawAVG, not an fcue. It is declared
-                            ' outside the bin loop and never reset, so ThetaWidx keeps the zone
-                            ' chosen in an earlier bin unless a later zone beats every average
-                            ' seen so far in this call. If every average is 0 or below, ThetaWidx
-                            ' stays 0.
+                            ' fcueMax holds the highest thetawAVG, not an fcue. It is reset
+                            ' at the start of each bin, so ThetaWidx is the zone with the
+                            ' highest average in this bin. If every average is 0 or below,
+                            ' ThetaWidx stays 0.
                             If thetawAVG_(ni_w) > fcueMax Then
                                 fcueMax = thetawAVG_(ni_w)
                                 ThetaWidx = ni_w 'salvo l'indice del valore massimo
@@ -340,10 +342,9 @@ Partial Public Class clPompaDiCalore
                         t_f2_bin = t_f1_bin
                     End If
 
-                    ' tfreddo1ok and tcalda1ok are only ever set to True. As Dims without an
-                    ' initializer inside the loop, once True they stay True for later cells and
-                    ' later bins of this call.
-                    Dim tfreddo1ok As Boolean
+                    ' tfreddo1ok and tcalda1ok start False for each cell and are set to True
+                    ' only when the bin lies outside the table range.
+                    Dim tfreddo1ok As Boolean = False
                     ' Outside the cold range, the corners are taken from the first or last TFredda
                     ' row, and tfreddo1ok lets the cold test pass for that cell.
                     If coppia.Key < TFredda.Item(0) Or coppia.Key > TFredda.Item(TFredda.Count - 1) Then
@@ -406,7 +407,7 @@ Partial Public Class clPompaDiCalore
                         End If
                     End If
 
-                    Dim tcalda1ok As Boolean
+                    Dim tcalda1ok As Boolean = False
                     ' The same clamping applies on the hot side, against the first or last TCalda
                     ' column.
                     If ThetaPozzoCaldo < TCalda.Item(0) Or ThetaPozzoCaldo > TCalda.Item(TCalda.Count - 1) Then
