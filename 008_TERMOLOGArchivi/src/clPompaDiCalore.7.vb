@@ -383,7 +383,6 @@ Partial Public Class clPompaDiCalore
     ''' </summary>
     Public Overrides Sub CaricaDaXML(ByVal GUID_XML As String, ByVal GUID_Appartenenza As String)
 
-        On Error Resume Next
         Dim NomeFileXMLGeneratore As String = clGeneratoreBase_XML.NomeFileXMLGeneratore(folderTemp, GUID_XML)
 
         Dim fXmlPDC As New System.IO.FileInfo(NomeFileXMLGeneratore)
@@ -397,12 +396,14 @@ Partial Public Class clPompaDiCalore
         ' With no resolver, external DTDs and entities referenced by the file are not fetched.
         oReadXml.XmlResolver = Nothing
 
-        ReadXml(oReadXml)
-
-        ' Because errors are skipped, these Close calls still run even when ReadXml throws
-        ' partway.
-        oReadXml.Close()
-        oRead.Close()
+        ' These Close calls still run when ReadXml throws partway. The error then reaches the
+        ' caller and the identifiers are not set.
+        Try
+            ReadXml(oReadXml)
+        Finally
+            oReadXml.Close()
+            oRead.Close()
+        End Try
         Me.GUID_XML = GUID_XML
         Me.GUID_appartenenza = GUID_Appartenenza
 
