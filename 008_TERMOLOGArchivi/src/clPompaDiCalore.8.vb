@@ -41,13 +41,6 @@ Partial Public Class clPompaDiCalore
 
 
             If reader.Name = "b5" OrElse reader.Name = "Combustibile" Then Combustibile = reader.ReadElementString()
-            If Combustibile = "" Then
-                If TipoPompa = E_TipoPompa.Assorbimento Then
-                    Combustibile = "Energia elettrica"
-                Else
-                    Combustibile = "Metano"
-                End If
-            End If
 
             If reader.Name = "b6" OrElse reader.Name = "AusiliariElettriciACS" Then AusiliariElettrici_W = Val(reader.ReadElementString())
             If reader.Name = "b7" OrElse reader.Name = "AusiliariElettriciRisc" Then AusiliariElettrici_H_C = Val(reader.ReadElementString())
@@ -260,6 +253,14 @@ Partial Public Class clPompaDiCalore
                 Case E_TipoPompa.Compressione
                     categoria = E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
             End Select
+
+            If Combustibile = "" Then
+                If TipoPompa = E_TipoPompa.Assorbimento Then
+                    Combustibile = "Metano"
+                Else
+                    Combustibile = "Energia elettrica"
+                End If
+            End If
 
             If reader.Name = "fp21" OrElse reader.Name = "Wbollaux" Then Wbollaux = Val(reader.ReadElementString())
             ZonaClimatica = CInt(reader.ReadElementString())        'parametro
