@@ -213,7 +213,7 @@ Partial Public Class clProgetto
     ''' <summary>
     ''' Serve a sapere se il file è stato aperto come progetto PDC
     ''' </summary>
-    <System.Xml.Serialization.XmlAttribute("r5")>
+    <System.Xml.Serialization.XmlAttribute("r50")>
     Public Property SoloProgettoPDC As Boolean
         Get
             Return p_SoloProgettoPDC
@@ -334,7 +334,7 @@ Partial Public Class clProgetto
     <System.Xml.Serialization.XmlAttribute("r28")>
     Public Property SuperBonus As Boolean 'Import ecobonus 90
 
-    <System.Xml.Serialization.XmlAttribute("r29")>
+    <System.Xml.Serialization.XmlAttribute("r51")>
     Public Property NomeFileOrigine As String
     ''' <summary>
     ''' True only for a superbonus project opened in certification-only mode.
