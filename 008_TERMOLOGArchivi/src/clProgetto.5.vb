@@ -512,6 +512,7 @@ Partial Public Class clProgetto
             FattoriConversione_Legge90.fpren_El_Coge_Exp = value
         End Set
     End Property
+    <System.Xml.Serialization.XmlIgnore()>
     Public Property fpnren_El_Phv_Exp As Single
         Get
             Return FattoriConversione_Legge90.fpnren_El_Phv_Exp
