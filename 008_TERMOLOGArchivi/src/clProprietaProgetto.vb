@@ -1506,6 +1506,7 @@ Public Class clProprietaProgetto
         Conteggio = 1
         Dim Nome As String = String.Format("{0} {1}", prefisso, Conteggio.ToString)
         Dim i As Integer
+RicontrollaZone:
         i = 1
         ' Each clash bumps the number and restarts the scan from the first zone, so the result
         ' matches no zone name in any case. Example: with zones "Zona 2" and "zona 1" and prefix
@@ -1519,8 +1520,8 @@ Public Class clProprietaProgetto
                 i = i + 1
             End If
         Loop
-        ' The exclusion list is checked after the zones, restarting from its first item on each
-        ' clash.
+        ' The exclusion list is checked after the zones; on each clash the zones and then the
+        ' list are checked again from the start.
         If Not ListaEsclusione Is Nothing Then
             i = 0
             Do Until i > ListaEsclusione.Count - 1
@@ -1528,6 +1529,7 @@ Public Class clProprietaProgetto
                     Conteggio = Conteggio + 1
                     Nome = String.Format("{0} {1}", prefisso, Conteggio.ToString)
                     i = 0
+                    GoTo RicontrollaZone
                 Else
                     i = i + 1
                 End If
@@ -1546,6 +1548,7 @@ Public Class clProprietaProgetto
         Dim Conteggio As Integer = 1
         Dim Nome As String = String.Format("{0} {1}", prefisso, Conteggio.ToString)
         Dim i As Integer
+RicontrollaZone:
         i = 1
         Do Until i > gb_numZoneNon
             If gb_ZoneNon(i).Nome.ToLower = Nome.ToLower Then
@@ -1565,6 +1568,7 @@ Public Class clProprietaProgetto
                     Conteggio = Conteggio + 1
                     Nome = String.Format("{0} {1}", prefisso, Conteggio.ToString)
                     i = 0
+                    GoTo RicontrollaZone
                 Else
                     i = i + 1
                 End If
