@@ -242,22 +242,24 @@ Public Class clRadiatore
                 cmd.CommandText = "SELECT DISTINCT (Marca) FROM Caloriferi ORDER BY Marca"
                 Dim rs2 As SqlCeDataReader = cmd.ExecuteReader
                 While rs2.Read
-                    ' A NULL value makes GetString throw. The exception is logged and the
-                    ' lists keep only the entries read up to that point.
-                    marca.Add(rs2.GetString(0))
+                    ' NULL values are skipped, since GetString would throw on them.
+                    If Not rs2.IsDBNull(0) Then marca.Add(rs2.GetString(0))
                 End While
+                rs2.Close()
 
                 cmd.CommandText = "SELECT DISTINCT (Modello) FROM Caloriferi ORDER BY Modello"
                 rs2 = cmd.ExecuteReader
                 While rs2.Read
-                    modello.Add(rs2.GetString(0))
+                    If Not rs2.IsDBNull(0) Then modello.Add(rs2.GetString(0))
                 End While
+                rs2.Close()
 
                 cmd.CommandText = "SELECT DISTINCT (Tipo) FROM Caloriferi ORDER BY Tipo"
                 rs2 = cmd.ExecuteReader
                 While rs2.Read
-                    tipo.Add(rs2.GetString(0))
+                    If Not rs2.IsDBNull(0) Then tipo.Add(rs2.GetString(0))
                 End While
+                rs2.Close()
 
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
@@ -278,7 +280,10 @@ Public Class clRadiatore
         ' A connection created here is closed in the Finally block. A connection supplied by
         ' the caller is left open.
         If connection Is Nothing Then connection = clHelperDBSqlCE.getConnection : _newConnection = True
-        If (_id = 0) OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then Return 0
+        If (_id = 0) OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then
+            If _newConnection AndAlso connection IsNot Nothing Then connection.Close()
+            Return 0
+        End If
 
         Using cmd As SqlCeCommand = connection.CreateCommand
             Try

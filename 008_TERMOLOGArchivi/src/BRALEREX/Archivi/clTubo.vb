@@ -90,8 +90,9 @@ Namespace Global.TERMOLOG.Archivi
                 Dim tb As SqlCeDataReader = cmd.ExecuteReader()
 
                 While (tb.Read())
-                    tipo.Add(tb.GetString(0))
+                    If Not tb.IsDBNull(0) Then tipo.Add(tb.GetString(0))
                 End While
+                tb.Close()
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
             Finally
