@@ -424,7 +424,7 @@ End Class
 #Region "Edificio"
     Public Shared Sub EliminaCentrale(GUID_Solare As String, pEdificio As Edificio.Edificio, folderTemp As String)
         Dim fileName As String = pEdificio.SolariTermici.Find(GUID_Solare).nomeFileSlrX(folderTemp)
-        If File.Exists(fileName) Then File.Delete(fileName)
+        If File.Exists(fileName) AndAlso Not pEdificio.SolariTermici.Find(GUID_Solare).Grafico Then File.Delete(fileName)
         ' The loop runs backwards so RemoveAt leaves the remaining indices valid.
         For i = pEdificio.SolariTermici.Count - 1 To 0 Step -1
             With pEdificio.SolariTermici(i)
