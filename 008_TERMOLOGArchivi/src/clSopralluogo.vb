@@ -65,7 +65,7 @@ Public Class clSopralluogo
 			End If
 			If reader.Name = "Data" Then
 				' Expects the DateTime.ToBinary number written by WriteXml.
-				Data = DateTime.FromBinary(Val(reader.ReadElementString))
+				Data = DateTime.FromBinary(Long.Parse(reader.ReadElementString))
 			End If
 			If reader.Name = "Note" Then
 				Note = reader.ReadElementString("Note")
