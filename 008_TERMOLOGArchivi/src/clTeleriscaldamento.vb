@@ -78,7 +78,7 @@ Imports System.Xml.Serialization
                     swrScrivi.WriteLine("PLss_env = PLss_env" & PLss_envMESE)
                 End If
             End If
-            CalcolaFi_I_ss_env = Pn() * (PLss_env / 100) * 1000
+            CalcolaFi_I_ss_env = Pn() * (PLss_envMESE / 100) * 1000
             If swrScrivi IsNot Nothing Then
                 swrScrivi.WriteLine("Fi_I_ss_env = fiss * (PLss_env / 100) * 1000 [W]:" & CalcolaFi_I_ss_env)
             End If
