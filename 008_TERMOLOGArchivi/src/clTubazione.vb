@@ -233,7 +233,7 @@ Public Class clTubazione
 		Get
 			' Select Case
 			Select Case Me.Disposizione_2013
-				Case E_Disposizione_2013.Interrata
+				Case E_Disposizione_2013.Interrata, E_Disposizione_2013.Incassata_isolata_interno, E_Disposizione_2013.Incassata_isolata_esterno, E_Disposizione_2013.Incassata_isolata_esterno_ambienti_non_climatizzati
 					Return 2
 				Case Else
 					Return 1
@@ -764,6 +764,10 @@ Public Class clTubazione
 		cc.GUID_TerminaleEmissione_tr_2013 = Me.GUID_TerminaleEmissione_tr_2013
 		cc.boolAMonteValvola_sc_2013 = Me.boolAMonteValvola_sc_2013 ' 14-11-2013
 		cc.boolEscludiRecupero_2013 = Me.boolEscludiRecupero_2013 ' 28-11-2013
+		cc.boolUiUeImposte_2013 = Me.boolUiUeImposte_2013
+		cc.Ue_Imposta_2013 = Me.Ue_Imposta_2013
+		cc.Ui_Imposta_2013 = Me.Ui_Imposta_2013
+		cc.listaID_ZoneClimatizzate_2013 = New List(Of Integer)(Me.listaID_ZoneClimatizzate_2013)
 
 		cc.Descrizione = "Copia di " & Me.Descrizione
 		cc.Tipo = Me.Tipo
@@ -788,7 +792,7 @@ Public Class clTubazione
 		cc.cmbPrecalcolateIndex = Me.cmbPrecalcolateIndex
 		cc.IDZR = Me.IDZR
 
-		cc.OUT = Me.OUT  ' 20-11-2013
+		cc.OUT = Me.OUT.Clone  ' 20-11-2013
 		cc.IDCened = Me.IDCened
 
 		Return cc
@@ -852,14 +856,14 @@ Public Class clTubazione
 			' sends the same Lambda_G as lambda_t. The spacing e is sent only with raff.
 			Case 3
 				Call ToXML_Cened20_Argomento(sb, "lambda_g", Str(Me.Lambda_G).Trim)
-				Call ToXML_Cened20_Argomento(sb, "tubazioniAccoppiate", "false")
+				Call ToXML_Cened20_Argomento(sb, "tubazioniAccoppiate", IIf(Me.Tipo = E_TIPO_TUBAZ.Tubazione_in_coppia_incassata_nella_muratura_o_interrata, "true", "false"))
 				Call ToXML_Cened20_Argomento(sb, "z", Str(Me.Z).Trim)
 				If raff = True Then Call ToXML_Cened20_Argomento(sb, "e", Str(Me.E).Trim)
 				If Me.Tipo = E_TIPO_TUBAZ.Isolata_precalcolata Then Call ToXML_Cened20_Argomento(sb, "tubazioniInMuratura", Str(Me.TubazioneInMuraturaCENED).Trim)
 
 			Case 4
 				Call ToXML_Cened20_Argomento(sb, "lambda_t", Str(Me.Lambda_G).Trim)
-				Call ToXML_Cened20_Argomento(sb, "tubazioniAccoppiate", "false")
+				Call ToXML_Cened20_Argomento(sb, "tubazioniAccoppiate", IIf(Me.Tipo = E_TIPO_TUBAZ.Tubazione_in_coppia_incassata_nella_muratura_o_interrata, "true", "false"))
 				Call ToXML_Cened20_Argomento(sb, "z", Str(Me.Z).Trim)
 				If raff = True Then Call ToXML_Cened20_Argomento(sb, "e", Str(Me.E).Trim)
 
