@@ -418,7 +418,6 @@ Public Class clTubazione_Aria
 	''' Writes the enums as their numeric values, not as their labels. OUT is not written here.
 	''' </summary>
 	Sub WriteXml(ByVal writer As System.Xml.XmlWriter)
-		On Error Resume Next
 
 		writer.WriteElementString("GUID", Me.GUID)
 
