@@ -412,8 +412,8 @@ Public Class clT
         Next
 
         Dim PathStampa As String = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "T.doc")
-        GestoreTxtControl.SalvaFile(TXDocuments, PathStampa)
         StampaGenerica.AggiungiPieDiPagina(TXDocuments, False, True)
+        GestoreTxtControl.SalvaFile(TXDocuments, PathStampa)
         Return PathStampa
     End Function
 

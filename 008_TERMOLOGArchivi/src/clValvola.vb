@@ -101,6 +101,7 @@ Public Class clValvola
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         If _id = 0 OrElse connection Is Nothing OrElse connection.State = ConnectionState.Closed OrElse connection.State = ConnectionState.Broken Then
+            If local AndAlso connection IsNot Nothing Then connection.Close()
             Return 0
         End If
 
@@ -449,6 +450,7 @@ Public Class clValvola
                         ' that is 6.3 cm, so a 600 px image gets 100 × 6.3 / 15.87 ≈ 39.7, times
                         ' MaggiorazioneCaratteri.
                         Dim perc = (100 * (0.3 * (pageWidth * 0.0254) / larghezzaIMG)) * GestoreTxtControl.MaggiorazioneCaratteri
+                        i.Dispose()
 
                         GestoreTxtControl.InserisciImmagine(tx, file, True, perc, perc)
 
@@ -489,11 +491,11 @@ Public Class clValvola
         ' The file name is fixed, so each call overwrites the previous datasheet.
         Dim fOut As String = IO.Path.Combine(Strumenti.Programma.Folder_Temp2(), "T.doc")
 
-        GestoreTxtControl.SalvaFile(tx, fOut)
-
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         'aggiunge piede di pagina
         StampaGenerica.AggiungiPieDiPagina(tx, False, False, Nothing)
+
+        GestoreTxtControl.SalvaFile(tx, fOut)
 
         Return fOut
 

@@ -388,9 +388,9 @@ Public Class clValvoleDetentori
 
         ' The return value is the path of the filled sheet saved in the temp folder.
         Stampa = IO.Path.Combine(Strumenti.Programma.Folder_Temp2(), "Valvole.doc")
-        GestoreTxtControl.SalvaFile(TextControl2, Stampa)
-
         StampaGenerica.AggiungiPieDiPagina(TextControl2, False, False, Nothing)
+
+        GestoreTxtControl.SalvaFile(TextControl2, Stampa)
     End Function
 
 #End Region
