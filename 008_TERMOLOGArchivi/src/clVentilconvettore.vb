@@ -117,21 +117,23 @@ Imports TERMOLOG.Archivi.clHelperDBSqlCE
 
                 cmd.CommandText = "SELECT DISTINCT (Marca) FROM Ventilconvettori ORDER BY Marca"
                 Dim dtr = cmd.ExecuteReader()
-                ' A NULL value makes GetString throw. The exception is logged, and the lists keep
-                ' only what was read before it.
+                ' NULL values are skipped, since GetString would throw on them.
                 While dtr.Read
-                    marca.Add(dtr.GetString(0))
+                    If Not dtr.IsDBNull(0) Then marca.Add(dtr.GetString(0))
                 End While
+                dtr.Close()
                 cmd.CommandText = "SELECT DISTINCT (Modello) FROM Ventilconvettori ORDER BY Modello"
                 dtr = cmd.ExecuteReader()
                 While dtr.Read
-                    modello.Add(dtr.GetString(0))
+                    If Not dtr.IsDBNull(0) Then modello.Add(dtr.GetString(0))
                 End While
+                dtr.Close()
                 cmd.CommandText = "SELECT DISTINCT (Tipo) FROM Ventilconvettori ORDER BY Tipo"
                 dtr = cmd.ExecuteReader()
                 While dtr.Read
-                    tipo.Add(dtr.GetString(0))
+                    If Not dtr.IsDBNull(0) Then tipo.Add(dtr.GetString(0))
                 End While
+                dtr.Close()
 
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
@@ -150,13 +152,13 @@ Imports TERMOLOG.Archivi.clHelperDBSqlCE
         Me.idDB = 0
 
         Dim CreatoDaFunzione As Boolean
+        ' For an Integer, comparing with Nothing is the same as comparing with 0.
+        If _id = Nothing Then Return Nothing
         If connection Is Nothing Then
             connection = clHelperDBSqlCE.getConnection()
             CreatoDaFunzione = True
         End If
 
-        ' For an Integer, comparing with Nothing is the same as comparing with 0.
-        If _id = Nothing Then Return Nothing
         If connection Is Nothing Then Return Nothing
         If connection.State = ConnectionState.Closed Then Return Nothing
         If connection.State = ConnectionState.Broken Then Return Nothing
@@ -681,6 +683,7 @@ Imports TERMOLOG.Archivi.clHelperDBSqlCE
 
                         Dim LarghezzaPagina = MyTextControl.Sections().GetItem().Format.PageSize.Width
                         Dim LarghezzaImmagine = immagineDaInserire.Width * 0.026458
+                        immagineDaInserire.Dispose()
                         ' The target width is 30 percent of the page width, scaled by the font
                         ' factor. The image width in pixels times 0.026458 gives centimetres at 96
                         ' dpi. For example, a page term of 21 and an 800 px image (21.17) give
@@ -727,6 +730,7 @@ Imports TERMOLOG.Archivi.clHelperDBSqlCE
         ' it failed.
         Dim fsSalvataggio As String = System.IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "VentilConvettore.doc")
         GestoreTxtControl.SalvaFile(MyTextControl, fsSalvataggio)
+        MyTextControl.Dispose()
         Return fsSalvataggio
 
     End Function
