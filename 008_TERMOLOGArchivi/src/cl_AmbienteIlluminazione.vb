@@ -275,7 +275,7 @@ Public Class cl_ContributoIlluminazione
                     collApporti.Add(newApporto)
                     newApporto = Nothing
                 End While
-                reader.ReadEndElement()
+                If reader.Name = "Apporti" Then reader.ReadEndElement()
             End If
             reader.ReadEndElement() ' chiude il record
         End If
