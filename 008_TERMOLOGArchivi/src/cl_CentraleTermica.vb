@@ -98,7 +98,7 @@ Public Class cl_CentraleTermica
 
     Public Property RipartisciImpianto As Boolean = False
     Public Property TipoRipartizioneImpianto As clProgetto.E_RIPARTIZIONE_IMPIANTO = clProgetto.E_RIPARTIZIONE_IMPIANTO.Ripartizione_percentuale_imposta
-    Public Property ValoreRipartizioneImpianto As Double = 1000
+    Public Property ValoreRipartizioneImpianto As Double = 100
 
 
     'PROVVISORIAMENTE AFFIANCO STATO AL SISTEMA IMPIANTISTICO, SUCCESSIVAMENTE VEDERE SE CONTINUARE AD UTILIZZARE QUESTO STATO E SE ELIMINARLO DAL SISTEMA IMPIANTISTICO
@@ -565,6 +565,7 @@ Public Class cl_CentraleTermica
                 If Zona.Get_Utilizza_Un_SI_H(Me.GUID_SI_H, "STATODIFATTO") = True Then
                     For iRamo As Integer = 0 To Zona.Ramificazioni_H.Count - 1
                         If Not Zona.Ramificazioni_H(iRamo).boolAttiva_2013 Then Continue For
+                        If Zona.Ramificazioni_H(iRamo).GUID_SI <> Me.GUID_SI_H Then Continue For
                         For iemi As Integer = 0 To Zona.Ramificazioni_H(iRamo).coll_TerminaliEmissione.Count - 1
                             boolAlmenoUnaEmissione = True
                             If Zona.Ramificazioni_H(iRamo).coll_TerminaliEmissione(iemi).T_mandata > TmandataMAX Then
@@ -593,9 +594,9 @@ Public Class cl_CentraleTermica
         Dim TMandataMax As Double = Double.MinValue : Dim TRitornoMin As Double = Double.MaxValue
 
         If Tipologia_SI_H(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico Then
-            TMandata = 35 : TRitorno = 30
+            TMandataMax = 35 : TRitornoMin = 30
         ElseIf Tipologia_SI_H(ClGlobal.edificio) = cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto Then
-            TMandata = 20 : TRitorno = 19
+            TMandataMax = 20 : TRitornoMin = 19
         Else
             For Each Zona In ZoneRiscaldate
                 If Serve_H Then
