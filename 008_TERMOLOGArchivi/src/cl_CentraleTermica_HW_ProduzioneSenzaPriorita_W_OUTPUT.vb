@@ -18,7 +18,7 @@ Public Class cl_CentraleTermica_HW_ProduzioneSenzaPriorita_W_OUTPUT
     End Sub
 
     Public Sub ReadXml(reader As XmlReader)
-        On Error Resume Next
+        On Error GoTo 0
         If reader.Name = "cl_CentraleTermica_HW_ProduzioneSenzaPriorita_W_OUTPUT" Then
             reader.ReadStartElement("cl_CentraleTermica_HW_ProduzioneSenzaPriorita_W_OUTPUT")
             For i As Integer = 0 To 12 - 1
