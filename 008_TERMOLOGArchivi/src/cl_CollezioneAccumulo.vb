@@ -144,6 +144,7 @@ Public Class cl_CollezioneAccumulo
                 listaProduttori.Add(drProduttori(0), drProduttori(1))
             End While
             drProduttori.Close()
+            dbCommand.Dispose()
 
             dbCommand = New SqlCeCommand(select_sql, connection)
             Dim dr As SqlCeDataReader = dbCommand.ExecuteReader()
