@@ -81,10 +81,10 @@ Public Class cl_CollezioneCentraleTermica
 
     Function Find_By_GUID_SI(ByVal GUID_SI_H As String, ByVal GUID_SI_W As String, ByVal stato As String) As cl_CentraleTermica
         On Error Resume Next
-        ' With only one GUID given, the search goes to the single-service lookup and stato is not
-        ' passed on, so a plant in any state can match.
-        If GUID_SI_H <> "" AndAlso GUID_SI_W = "" Then Return Find_By_GUID_SI_H(GUID_SI_H)
-        If GUID_SI_W <> "" AndAlso GUID_SI_H = "" Then Return Find_By_GUID_SI_W(GUID_SI_W)
+        ' With only one GUID given, the search goes to the single-service lookup and stato is
+        ' passed on, so only a plant in that state can match.
+        If GUID_SI_H <> "" AndAlso GUID_SI_W = "" Then Return Find_By_GUID_SI_H(GUID_SI_H, stato)
+        If GUID_SI_W <> "" AndAlso GUID_SI_H = "" Then Return Find_By_GUID_SI_W(GUID_SI_W, stato)
 
         For Each centrale As cl_CentraleTermica In Me
             If stato <> "" Then
