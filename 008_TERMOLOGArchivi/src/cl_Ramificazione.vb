@@ -48,9 +48,9 @@ Public Class cl_Ramificazione
     ''' </summary>
     Public Shared Function Terminale_Pulisci(ByVal idZona As Integer, ByVal cartella As String, ByVal listaEsistenti As List(Of String)) As Boolean
         On Error Resume Next
-        Dim fmt As String = IO.Path.Combine(cartella, "input\ZR_Ramificazioni_{0}.xml")
+        Dim fmt As String = "input\ZR_Ramificazioni_{0}.xml"
         ' With cartella "P" and idZona 3, the path is "P\input\ZR_Ramificazioni_3.xml".
-        Dim FilePath As String = String.Format(fmt, idZona.ToString)
+        Dim FilePath As String = IO.Path.Combine(cartella, String.Format(fmt, idZona.ToString))
         If Not IO.File.Exists(FilePath) Then Return False
 
         Dim collRamH As New cl_Collezione_Ramificazioni_H
@@ -112,6 +112,7 @@ Public Class cl_Ramificazione
         ' step.
         Reader.Close()
         sr.Close()
+        If Err.Number <> 0 Then Return False
 
         Dim doSave As Boolean
 
@@ -167,7 +168,7 @@ Public Class cl_Ramificazione
             writer.Close()
             sw.Close()
 
-            Return True
+            Return Err.Number = 0
         End If
         Return False
     End Function
