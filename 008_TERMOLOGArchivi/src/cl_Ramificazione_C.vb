@@ -287,8 +287,8 @@ Imports TERMOLOG.Strumenti
             t.tipoTerminaleMagg4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Ventilconvettori_2013
             t.Esponente_curva = 1.3
             ' Example: TZona 26 with 7 and 12 °C gives a fluid mean of 9.5 and a stored value of
-            ' (26 + 9.5) / 2 = 17.75.
-            t.Differenza_T_media_fluido_ambiente = (TZona + (t.T_mandata + t.T_ritorno) / 2) / 2
+            ' 26 - 9.5 = 16.5.
+            t.Differenza_T_media_fluido_ambiente = TZona - (t.T_mandata + t.T_ritorno) / 2
             t.Potenza_termica_nominale = 80
         End If
         ' Reset on both paths before Calcola, so a clone never keeps the first terminal's
@@ -452,7 +452,7 @@ Imports TERMOLOG.Strumenti
             If reader.Name = "cmbTipoVelocita_tr" Then Me.cmbTipoVelocita_tr = Val(reader.ReadElementString("cmbTipoVelocita_tr"))
             ' Read and discarded: this class has no field for it.
             If reader.Name = "boolPresenteValvola_sc" Then reader.ReadElementString("boolPresenteValvola_sc")
-            If reader.Name = "T_f_des_sc" Then Me.T_f_des_sc = reader.ReadElementString("T_f_des_sc")
+            If reader.Name = "T_f_des_sc" Then Me.T_f_des_sc = Val(reader.ReadElementString("T_f_des_sc"))
 
 
             '------------------
