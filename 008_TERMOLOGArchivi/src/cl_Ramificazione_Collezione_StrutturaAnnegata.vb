@@ -13,7 +13,7 @@
 
     'GESTIONE PER XML 
     Public Sub ReadXml(reader As System.Xml.XmlReader)
-        On Error Resume Next
+        On Error GoTo 0
         If reader.Name = "StruttureAnnegate" Then
             reader.ReadStartElement("StruttureAnnegate")
             ' Each Item reads its own fields. Its end tag is consumed here before the loop tests
