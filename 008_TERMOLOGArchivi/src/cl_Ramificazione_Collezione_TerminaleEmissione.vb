@@ -27,9 +27,9 @@
 
     'GESTIONE PER XML 
     Public Sub ReadXml(reader As System.Xml.XmlReader)
-        ' On Error Resume Next skips any failing statement, so a bad item leaves the list holding
-        ' the items added before it.
-        On Error Resume Next
+        ' Any failing statement raises its error to the caller, so a bad item or a malformed
+        ' structure is not passed over in silence.
+        On Error GoTo 0
         ' Nothing is read unless the reader is on the TerminaleEmissione start tag.
         If reader.Name = "TerminaleEmissione" Then
             reader.ReadStartElement("TerminaleEmissione")
