@@ -354,30 +354,30 @@ Public Class cl_Ramificazione_H_OUTPUT_TerminaleEmissione
             For I = 0 To 11
                 '
                 ' Temperature mensili medie a regime di emissione
-                If reader.Name = "T_star" Then Me.T_star(I) = Val(reader.ReadElementString("T_star"))
-                If reader.Name = "B_av" Then Me.B_av(I) = Val(reader.ReadElementString("B_av"))
+                If reader.Name = "T_star" & CStr(I) Then Me.T_star(I) = Val(reader.ReadElementString(reader.Name))
+                If reader.Name = "B_av" & CStr(I) Then Me.B_av(I) = Val(reader.ReadElementString(reader.Name))
                 '
                 'Rapporto reciproco del modulo frazionamento
-                If reader.Name = "MR" Then Me.MR(I) = Val(reader.ReadElementString("MR"))
+                If reader.Name = "MR" & CStr(I) Then Me.MR(I) = Val(reader.ReadElementString(reader.Name))
                 '                  
                 'Fattore di carico medio del Terminale di Emissione
-                If reader.Name = "FC_em" Then Me.FC_em(I) = Val(reader.ReadElementString("FC_em"))
+                If reader.Name = "FC_em" & CStr(I) Then Me.FC_em(I) = Val(reader.ReadElementString(reader.Name))
                 '
                 'Frazione di energia termica richiesta dall'utilizzatore esterno all'ambiente
-                If reader.Name = "Fi_em_av" Then Me.Fi_em_av(I) = Val(reader.ReadElementString("Fi_em_av"))
+                If reader.Name = "Fi_em_av" & CStr(I) Then Me.Fi_em_av(I) = Val(reader.ReadElementString(reader.Name))
                 'Temperatura di emissione di Servizio
-                If reader.Name = "T_em_av" Then Me.T_em_av(I) = Val(reader.ReadElementString("T_em_av"))
+                If reader.Name = "T_em_av" & CStr(I) Then Me.T_em_av(I) = Val(reader.ReadElementString(reader.Name))
                 'Temperatura di emissione terminale
                 '
-                If reader.Name = "T_emt_av" Then Me.T_emt_av(I) = Val(reader.ReadElementString("T_emt_av"))
-                If reader.Name = "M_emt_av" Then Me.M_emt_av(I) = Val(reader.ReadElementString("M_emt_av"))
-                If reader.Name = "M_em_av" Then Me.M_em_av(I) = Val(reader.ReadElementString("M_em_av"))
+                If reader.Name = "T_emt_av" & CStr(I) Then Me.T_emt_av(I) = Val(reader.ReadElementString(reader.Name))
+                If reader.Name = "M_emt_av" & CStr(I) Then Me.M_emt_av(I) = Val(reader.ReadElementString(reader.Name))
+                If reader.Name = "M_em_av" & CStr(I) Then Me.M_em_av(I) = Val(reader.ReadElementString(reader.Name))
                 '
-                If reader.Name = "T_emt_f_av" Then Me.T_emt_f_av(I) = Val(reader.ReadElementString("T_emt_f_av"))
-                If reader.Name = "T_em_f_av" Then Me.T_em_f_av(I) = Val(reader.ReadElementString("T_em_f_av"))
+                If reader.Name = "T_emt_f_av" & CStr(I) Then Me.T_emt_f_av(I) = Val(reader.ReadElementString(reader.Name))
+                If reader.Name = "T_em_f_av" & CStr(I) Then Me.T_em_f_av(I) = Val(reader.ReadElementString(reader.Name))
                 '
-                If reader.Name = "T_emt_r_av" Then Me.T_emt_r_av(I) = Val(reader.ReadElementString("T_emt_r_av"))
-                If reader.Name = "T_em_r_av" Then Me.T_em_r_av(I) = Val(reader.ReadElementString("T_em_r_av"))
+                If reader.Name = "T_emt_r_av" & CStr(I) Then Me.T_emt_r_av(I) = Val(reader.ReadElementString(reader.Name))
+                If reader.Name = "T_em_r_av" & CStr(I) Then Me.T_em_r_av(I) = Val(reader.ReadElementString(reader.Name))
                 '
             Next
             ' end OUTPUT_TERMINALE_EMISSIONE
