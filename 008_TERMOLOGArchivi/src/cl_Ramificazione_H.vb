@@ -306,7 +306,7 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
             RAM_T.tipoTerminaleMin4 = E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
             RAM_T.tipoTerminaleMagg4 = E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
             RAM_T.Esponente_curva = 1.3
-            RAM_T.Differenza_T_media_fluido_ambiente = (TZona + (RAM_T.T_mandata + RAM_T.T_ritorno) / 2) / 2
+            RAM_T.Differenza_T_media_fluido_ambiente = (RAM_T.T_mandata + RAM_T.T_ritorno) / 2 - TZona
             RAM_T.Potenza_termica_nominale = 80
         End If
 
@@ -1082,6 +1082,8 @@ Public Class cl_Ramificazione_H : Inherits cl_Ramificazione
             check1 = 0
             check2 = 0
             conoscoDato_Fi_des = 0
+            Teta_f_des = 0
+            Teta_r_des = 0
             boolTerminaliEmissione_InParallelo = 0
             boolPresenteValvola_sc = 0
 
