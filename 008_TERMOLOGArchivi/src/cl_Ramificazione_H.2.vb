@@ -348,6 +348,7 @@ Public Class cl_Ramificazione_H_OUTPUT_TerminaleEmissione
         If reader.Name = "cl_Ramificazione_H_OUTPUT_TerminaleEmissione" Then
             '
             ' start
+            Dim bVuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("cl_Ramificazione_H_OUTPUT_TerminaleEmissione")
             '
             'OUTPUT_TERMINALE_EMISSIONE in classe 11300:2013
@@ -381,7 +382,7 @@ Public Class cl_Ramificazione_H_OUTPUT_TerminaleEmissione
                 '
             Next
             ' end OUTPUT_TERMINALE_EMISSIONE
-            reader.ReadEndElement()
+            If Not bVuoto Then reader.ReadEndElement()
             '
         End If
         '

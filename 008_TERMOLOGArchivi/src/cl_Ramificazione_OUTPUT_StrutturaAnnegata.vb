@@ -17,14 +17,17 @@
         On Error Resume Next
         ' This tag name must stay the same in ReadXml and WriteXml.
         If reader.Name = "cl_Ramificazione_H_OUTPUT_StrutturaAnnegata" Then
+            Dim bVuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("cl_Ramificazione_H_OUTPUT_StrutturaAnnegata")
 
             ' Reads must follow the write order Ui, Ue, fj, because each test looks only at the
             ' current node. A zero left out on write leaves the field unchanged.
-            If reader.Name = "Ui" Then Ui = Val(reader.ReadElementString("Ui"))
-            If reader.Name = "Ue" Then Ue = Val(reader.ReadElementString("Ue"))
-            If reader.Name = "fj" Then fj = Val(reader.ReadElementString("fj"))
-            reader.ReadEndElement()
+            If Not bVuoto Then
+                If reader.Name = "Ui" Then Ui = Val(reader.ReadElementString("Ui"))
+                If reader.Name = "Ue" Then Ue = Val(reader.ReadElementString("Ue"))
+                If reader.Name = "fj" Then fj = Val(reader.ReadElementString("fj"))
+                reader.ReadEndElement()
+            End If
         End If
     End Sub
     Public Sub WriteXml(writer As System.Xml.XmlWriter)
