@@ -390,7 +390,7 @@ Public Class cl_Ramificazione_TerminaleEmissione
       ' 161.7 ≈ 6.18. A nominal difference of 0 divides by zero, which for Double gives Infinity
       ' or NaN rather than an exception.
       dDeltaTMedio = Potenza_termica_nominale / Math.Pow(Differenza_T_media_fluido_ambiente, Esponente_curva)
-      If isNumero(B) = False Then B = 0
+      If isNumero(dDeltaTMedio) = False Then dDeltaTMedio = 0
       B = dDeltaTMedio
       dDeltaTMedio = 0
       'funzione Potenza emessa
@@ -453,6 +453,7 @@ Public Class cl_Ramificazione_TerminaleEmissione
             cmbRegolazione = cl_Ramificazione_TerminaleEmissione.E_REGOLAZIONE.MODULANTE
             cmbModulante_PotenzaPer = cl_Ramificazione_TerminaleEmissione.E_MODULANTE_POTENZA_PER.Modulazione_di_portata
             cmbModulante_CaratteristicaValvola = cl_Ramificazione_TerminaleEmissione.E_MODULANTE_CARATTERISTICA_VALVOLA.Valvola_deviatrice_sulla_mandata
+            cmbOnOff_CaratteristicaValvola = cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CARATTERISTICA_VALVOLA.Valvola_di_intecettazione
             cmbOnOff_CircuitoByPass = cl_Ramificazione_TerminaleEmissione.E_ON_OFF_CIRCUITO_BYPASS.Senza_circuito_di_bypass
             boolConValvolaTermostatica = False
             Grafico = False
