@@ -473,6 +473,7 @@ Public Class cl_MiniEolico_OUTPUT
     Public Sub Azzero()
         On Error Resume Next
         Array.Clear(Q_Phv_el_in, 0, 12)
+        Array.Clear(Q_Phv_el_out, 0, 12)
     End Sub
     ''' <summary>
     ''' Sum of the twelve months, for example twelve months of 100 give 1200.
