@@ -77,6 +77,7 @@
         ' Fields must be read in the same order WriteXml writes them. An element out of order does
         ' not match, and its field is left unchanged.
         If reader.Name = "cl_Ramificazione_H_OUTPUT_Emissione" Then
+            Dim elementoVuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement("cl_Ramificazione_H_OUTPUT_Emissione")
             If reader.Name = "correzione_f_emb" Then correzione_f_emb = Val(reader.ReadElementString("correzione_f_emb"))
             If reader.Name = "correzione_PareteRiflettente" Then correzione_PareteRiflettente = Val(reader.ReadElementString("correzione_PareteRiflettente"))
@@ -93,7 +94,7 @@
                 If reader.Name = "Qlrh_aux_e" & i Then Qlrh_aux_e(i) = Val(reader.ReadElementString("Qlrh_aux_e" & i))
                 If reader.Name = "Qaux_Wv" & i Then Qaux_Wv(i) = Val(reader.ReadElementString("Qaux_Wv" & i))
             Next
-            reader.ReadEndElement()
+            If Not elementoVuoto Then reader.ReadEndElement()
         End If
     End Sub
     Public Sub WriteXml(writer As System.Xml.XmlWriter)
