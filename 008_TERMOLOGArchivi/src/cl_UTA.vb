@@ -308,14 +308,14 @@ Public Class cl_UTA
             If reader.Name = "Stato" Then Stato = reader.ReadElementString("Stato")
 
             If reader.Name = "boolRecuperoCalore" Then boolRecuperoCalore = reader.ReadElementString("boolRecuperoCalore")
-            If reader.Name = "RecuperoCalore_PortataNom" Then RecuperoCalore_PortataNom = reader.ReadElementString("RecuperoCalore_PortataNom")
+            If reader.Name = "RecuperoCalore_PortataNom" Then RecuperoCalore_PortataNom = Val(reader.ReadElementString("RecuperoCalore_PortataNom"))
             If reader.Name = "boolRecuperoCalore_Rendimenti_secondo_UNI_EN_308" Then boolRecuperoCalore_Rendimenti_secondo_UNI_EN_308 = reader.ReadElementString("boolRecuperoCalore_Rendimenti_secondo_UNI_EN_308")
             If reader.Name = "RecuperoCalore_PercEfficienzaNom" Then RecuperoCalore_PercEfficienzaNom = Val(reader.ReadElementString("RecuperoCalore_PercEfficienzaNom"))
             For i = 0 To 6
                 ' This accepts up to seven repeated elements with the same name, which fills
                 ' indexes 0 to 6 in file order. If fewer are present, the later slots keep their
                 ' current values.
-                If reader.Name = "RecuperoCalore_ValoriRendimenti" Then RecuperoCalore_ValoriRendimenti(i) = reader.ReadElementString("RecuperoCalore_ValoriRendimenti")
+                If reader.Name = "RecuperoCalore_ValoriRendimenti" Then RecuperoCalore_ValoriRendimenti(i) = Val(reader.ReadElementString("RecuperoCalore_ValoriRendimenti"))
             Next
 
             If reader.Name = "boolVentilatoreRipresa" Then boolVentilatoreRipresa = reader.ReadElementString("boolVentilatoreRipresa")
@@ -419,7 +419,7 @@ Public Class cl_UTA
         Next
 
         writer.WriteElementString("boolVentilatoreRipresa", boolVentilatoreRipresa)
-        writer.WriteElementString("VentilatoreRipresa_PortataNom", VentilatoreRipresa_PortataNom)
+        writer.WriteElementString("VentilatoreRipresa_PortataNom", Str(VentilatoreRipresa_PortataNom))
         writer.WriteElementString("VentilatoreRipresa_AssEle", Str(VentilatoreRipresa_AssEle))
         writer.WriteElementString("VentilatoreRipresa_PercPotenzaEffettiva", Str(VentilatoreRipresa_PercPotenzaEffettiva))
 
