@@ -1256,9 +1256,8 @@ Imports TERMOLOG.Strumenti
 
     ''' <summary>
     ''' Deep copy through binary serialization, so the plants and all the arrays are duplicated, not
-    ''' shared. If Serialize fails it returns Nothing, Deserialize then fails on it and returns a
-    ''' new default instance, and the error from Close is skipped. In that case Clone returns a
-    ''' default instance rather than Nothing.
+    ''' shared. If Serialize fails it returns Nothing, Deserialize then fails on it and returns
+    ''' Nothing, and the error from Close is skipped. In that case Clone returns Nothing.
     ''' </summary>
     Public Function Clone() As Object Implements ICloneable.Clone
         On Error Resume Next
@@ -1306,8 +1305,8 @@ Imports TERMOLOG.Strumenti
             fotmatter = Nothing
             Return [myClass]
         Catch ex As Exception
-            Dim [myClass] As New cl_UnitaDiCalcolo_OUTPUT_PerServizio
-            Return [myClass]
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "clCertificazione_OUTPUT.Deserialize()")
+            Return Nothing
         End Try
 
     End Function
