@@ -131,16 +131,10 @@ Public Class ctrAlberoSerramenti
         End If
 
         For i = 0 To Me.AdvTree1.Nodes.Count - 1
-            If pschedtot.Item(i).IdSerramento = 0 Then
-                Continue For
-            End If
-            If dictStruttureNodes.ContainsKey(pschedtot.Item(i).IdSerramento) Then
-                tag = Math.Abs(CInt(dictStruttureNodes.Item(pschedtot.Item(i).IdSerramento).Tag))
-                If tag < 0 AndAlso soloConProfilo Then
-                    dictStruttureNodes.Item(pschedtot.Item(i).IdSerramento).Visible = False
+            tag = CInt(Me.AdvTree1.Nodes.Item(i).Tag)
+            If tag < 0 AndAlso soloConProfilo Then
+                Me.AdvTree1.Nodes.Item(i).Visible = False
 
-                End If
-                dictStruttureNodes.Item(pschedtot.Item(i).IdSerramento).Tag = Math.Abs(tag)
             End If
 
         Next
