@@ -16,7 +16,15 @@ Public Class ctrAllegati
         ' With Resume Next, any failing line is skipped and the loop continues. An unreadable
         ' image leaves its thumbnail blank.
         On Error Resume Next
+        Dim vecchi(FlowLayoutImmagini.Controls.Count - 1) As Control
+        FlowLayoutImmagini.Controls.CopyTo(vecchi, 0)
         FlowLayoutImmagini.Controls.Clear()
+        For Each vecchio As Control In vecchi
+            SuperToolTip1.SetToolTip(vecchio, Nothing)
+            Dim vecchiaBox As PictureBox = TryCast(vecchio, PictureBox)
+            If vecchiaBox IsNot Nothing AndAlso vecchiaBox.Image IsNot Nothing Then vecchiaBox.Image.Dispose()
+            vecchio.Dispose()
+        Next
 
         Dim filedati As String = Path.Combine(FolderTemp, "Allegati\Allegati.xml")
 
@@ -170,6 +178,7 @@ Public Class ctrAllegati
                 SalvaAllegati()
                 Aggiorna(Me.Allegati.Count - 1)
             End If
+            frm.Dispose()
 
         Next
 
@@ -216,6 +225,7 @@ Public Class ctrAllegati
             File.WriteAllText(filecat, frm.Allegato.Categoria)
 
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -248,6 +258,7 @@ Public Class ctrAllegati
             SalvaAllegati()
             Aggiorna(selezionato)
         End If
+        frm.Dispose()
 
     End Sub
 
@@ -302,9 +313,12 @@ Public Class ctrAllegati
     End Sub
 
     Private Sub SalvaAllegati()
-        On Error Resume Next
-        Dim filedati As String = Path.Combine(FolderTemp, "Allegati\Allegati.xml")
-        Me.Allegati.Salva(filedati)
+        Try
+            Dim filedati As String = Path.Combine(FolderTemp, "Allegati\Allegati.xml")
+            Me.Allegati.Salva(filedati)
+        Catch ex As Exception
+            MsgBox(ex.Message, vbExclamation, My.Resources.Attenzione)
+        End Try
     End Sub
 
     Private Sub btnEsportaImmagini_Click(sender As Object, e As EventArgs) Handles btnEsportaImmagini.Click
@@ -382,7 +396,8 @@ Public Class ctrAllegati
             File.WriteAllText(filecat, frm.Allegato.Categoria)
         End If
 
-        Return frm.Allegato
+        NuovoAllegato = frm.Allegato
+        frm.Dispose()
 
     End Function
 
