@@ -718,6 +718,7 @@ Public Class ctrApportiInterni
         Else
             CaloreEmesso = function_CaloreEmessoPersone_Sensibile(txtTemperatura.Value)
             kPercPersone = 1
+            AreaPersona = 1
         End If
 
         ' Example with the simplified method, sedentary activity, 1 person, 5 days and 24 checked
