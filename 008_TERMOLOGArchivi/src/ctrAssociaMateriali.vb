@@ -156,7 +156,7 @@ Public Class ctrAssociaMateriali
             Else
                 id = 0
             End If
-            ' Rows with id 0 are skipped, so clearing a row does not remove a link already in the
+            ' Rows with id 0 are removed, so clearing a row also removes a link already in the
             ' dictionary.
             If id <> 0 Then
                 If Not pDizionarioMateriali.ContainsKey(gridMateriali(riga, 1).Text) Then
@@ -164,6 +164,8 @@ Public Class ctrAssociaMateriali
                 Else
                     pDizionarioMateriali(gridMateriali(riga, 1).Text) = id
                 End If
+            Else
+                pDizionarioMateriali.Remove(gridMateriali(riga, 1).Text)
             End If
         Next
         SalvaDizionarioMateriali()
@@ -202,7 +204,7 @@ Public Class ctrAssociaMateriali
             riga += 1
         Next
         gridMateriali.ColWidths(1) = gridMateriali.GridBounds.Width / 2
-        gridMateriali.ColWidths(2) = gridMateriali.GridBounds.Width / 2 - 2
+        gridMateriali.ColWidths(2) = gridMateriali.GridBounds.Width / 2 - 2 - SystemInformation.VerticalScrollBarWidth
     End Sub
 
     Private Sub SalvaDizionarioMateriali()
