@@ -320,6 +320,7 @@ Partial Public Class ctrBMP
             ia.SetColorKey(Color.White, Color.White)
             Dim d As New Rectangle(X, Y, W, H)
             e.Graphics.DrawImage(pImmagine, d, 0, 0, Me.W, Me.H, GraphicsUnit.Pixel, ia)
+            ia.Dispose()
         End If
 
         '--------------------------------------------------------------------------------
@@ -383,7 +384,10 @@ Partial Public Class ctrBMP
 
                         End If
 
-                        e.Graphics.DrawString(pMisurare.ToString("N2"), New Font("Segoe UI", 8, FontStyle.Bold), Brushes.Black, (pNew.X + pOld.X) / 2, (pNew.Y + pOld.Y) / 2, sf)
+                        Using fnt As New Font("Segoe UI", 8, FontStyle.Bold)
+                            e.Graphics.DrawString(pMisurare.ToString("N2"), fnt, Brushes.Black, (pNew.X + pOld.X) / 2, (pNew.Y + pOld.Y) / 2, sf)
+                        End Using
+                        sf.Dispose()
 
                     End If
 
@@ -472,8 +476,9 @@ Partial Public Class ctrBMP
 
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles btnOkScala.Click
         On Error Resume Next
-        ' The text is converted implicitly. A non-numeric entry raises an error that is skipped,
-        ' leaving pMisurare at its previous value.
+        ' The text is converted implicitly. A non-numeric entry leaves pMisurare at its previous
+        ' value and the panel open.
+        If Not IsNumeric(txtScala.Text) Then Exit Sub
         pMisurare = txtScala.Text
         If pMisurare > 0 Then
             ' Scala is the pMdd–pMuu distance per unit of the entered length. Example: points 200
@@ -550,18 +555,17 @@ Partial Public Class ctrBMP
         On Error Resume Next
         ' Analyse image name to determine which format to be used as output
         Dim filename As String = NomeFile
-        ' Overwrites the source file in place. The check is case-sensitive, so a name ending in
-        ' "JPG" or in any other way saves nothing, yet the image is still reloaded and the view
-        ' reset.
-        If filename.EndsWith("jpg") Then
+        ' Overwrites the source file in place. The check ignores case; a name ending in any
+        ' other way saves nothing, yet the image is still reloaded and the view reset.
+        If filename.EndsWith("jpg", StringComparison.OrdinalIgnoreCase) Then
             immagine.SaveJpg(filename, 100)
-        ElseIf filename.EndsWith("png") Then
+        ElseIf filename.EndsWith("png", StringComparison.OrdinalIgnoreCase) Then
             immagine.SavePng(filename)
-        ElseIf filename.EndsWith("bmp") Then
+        ElseIf filename.EndsWith("bmp", StringComparison.OrdinalIgnoreCase) Then
             immagine.SaveBmp(filename)
-        ElseIf filename.EndsWith("gif") Then
+        ElseIf filename.EndsWith("gif", StringComparison.OrdinalIgnoreCase) Then
             immagine.SaveGif(filename)
-        ElseIf filename.EndsWith("jpeg") Then
+        ElseIf filename.EndsWith("jpeg", StringComparison.OrdinalIgnoreCase) Then
             immagine.SaveJpg(filename, 100)
         End If
 
@@ -575,6 +579,11 @@ Partial Public Class ctrBMP
 
         ' Filters the file on disk, not pImmagine, so it works on the last saved state.
         Dim immagine As KalikoImage = GetImmagineDaFiltrare()
+        If immagine Is Nothing Then
+            Me.Cursor = Cursors.Arrow
+            MsgBox("Impossibile aprire l'immagine", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, My.Resources.Attenzione)
+            Exit Sub
+        End If
 
         ' Create filter and apply settings
         Dim filter As New DesaturationFilter()
@@ -584,6 +593,7 @@ Partial Public Class ctrBMP
 
         ' Save image
         SalvaImmagineModificata(immagine)
+        immagine.Dispose()
         Me.Cursor = Cursors.Arrow
     End Sub
     Public Sub CaricaDaClipBoard()
@@ -607,7 +617,9 @@ Partial Public Class ctrBMP
         nomeImmagine = Path.Combine(Programma.Folder_Progetti, nomeImmagine & ".jpg")
         ' Save with only a path picks the encoder from the image's own format, not from the .jpg
         ' extension.
-        My.Computer.Clipboard.GetImage.Save(nomeImmagine)
+        Using imgAppunti As Image = My.Computer.Clipboard.GetImage
+            imgAppunti.Save(nomeImmagine)
+        End Using
         NomeFile = nomeImmagine
         Mostra()
         pctAnteprima.Refresh()
@@ -634,7 +646,9 @@ Partial Public Class ctrBMP
         ' An empty name or a missing file does nothing; the previous image and view stay.
         If NomeFile <> "" Then
             If File.Exists(NomeFile) Then
-                pImmagine = CaricaImmagine(NomeFile)
+                Dim nuovaImmagine As Image = CaricaImmagine(NomeFile)
+                If pImmagine IsNot Nothing Then pImmagine.Dispose()
+                pImmagine = nuovaImmagine
                 W = GetSizeImmagine(NomeFile).Width
                 H = GetSizeImmagine(NomeFile).Height
                 ' Fits the image to the panel: width first, height instead if the image would
@@ -683,12 +697,12 @@ Partial Public Class ctrBMP
             ' DrawImage. Any failure, including no image or an empty selection, returns False
             ' instead of throwing.
             Dim ritaglio As Rectangle = Me.Ritaglio
-            Dim img As Drawing.Image = pImmagine.Clone
-            Dim bmp As Bitmap = New Bitmap(ritaglio.Width, ritaglio.Height)
-            Using graph As Graphics = Graphics.FromImage(bmp)
-                graph.DrawImage(img, New Rectangle(0, 0, ritaglio.Width, ritaglio.Height), ritaglio, GraphicsUnit.Pixel)
-                img.Dispose()
-                bmp.Save(destinazione)
+            Using img As Drawing.Image = pImmagine.Clone, bmp As Bitmap = New Bitmap(ritaglio.Width, ritaglio.Height)
+                Using graph As Graphics = Graphics.FromImage(bmp)
+                    graph.DrawImage(img, New Rectangle(0, 0, ritaglio.Width, ritaglio.Height), ritaglio, GraphicsUnit.Pixel)
+                    img.Dispose()
+                    bmp.Save(destinazione)
+                End Using
             End Using
             Return True
         Catch ex As Exception
