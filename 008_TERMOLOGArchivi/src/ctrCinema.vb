@@ -72,6 +72,7 @@ Public Class ctrCinema
         Dim Delimeter As String = "|"
         Dim ii As Integer
         'parser
+        If Not IO.File.Exists(nf) Then Exit Sub
         Using parser As New Microsoft.VisualBasic.FileIO.TextFieldParser(nf)
             'delimetri
             parser.SetDelimiters(Delimeter)
