@@ -98,7 +98,9 @@ Partial Public Class ctrCloud
         points(2) = New Point(CInt(ancoraX2 - speed), CInt(ancoraY2 + HFreccia / 2 - freccia - speed))
         ghGIF.FillPolygon(Brushes.White, points)
 
-        ghGIF.DrawRectangle(New Pen(Color.FromArgb(120, 166, 117)), 0, 0, LarghezzaFinale - 1, AltezzaFinale - 1)
+        Dim penBordo As New Pen(Color.FromArgb(120, 166, 117))
+        ghGIF.DrawRectangle(penBordo, 0, 0, LarghezzaFinale - 1, AltezzaFinale - 1)
+        penBordo.Dispose()
 
         bmpGIF.Save(IO.Path.Combine(pcartellaProgettiWeb, guid & "_bis.jpg"))
         ' The Graphics draws onto bmpGIF, so it is released before the bitmap it wraps.
