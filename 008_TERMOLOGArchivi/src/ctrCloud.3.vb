@@ -101,11 +101,11 @@ Partial Public Class ctrCloud
 
         Next
 
-        ' Only in tile view: asks the worker to stop and pumps messages until IsBusy turns false.
+        ' Asks the worker to stop and pumps messages until IsBusy turns false.
         ' IsBusy clears only once the completion is handled on this thread, so DoEvents is needed.
         ' RunWorkerAsync further down throws if the worker is still busy, and the worker must not
         ' run while pListaGUID is being cleared and refilled.
-        If ButtonX4.Checked = False Then
+        If BackgroundWorker1.IsBusy = True Then
             Do While BackgroundWorker1.IsBusy = True
                 BackgroundWorker1.CancelAsync()
 
@@ -124,6 +124,7 @@ Partial Public Class ctrCloud
 
         Dim nomeimmagine As String
         Dim imm As Image = Immagini.CaricaImmagine(System.IO.Path.Combine(pcartellaProgettiWeb, "cloud_generica.jpg"))
+        If imm IsNot Nothing Then imm.Dispose()
 
         Dim listaTipiFiltro As New Generic.List(Of String)
         Dim Bvote As Boolean = True
