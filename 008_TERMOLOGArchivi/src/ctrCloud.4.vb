@@ -65,7 +65,10 @@ Partial Public Class ctrCloud
         fElemento.lblDataTermolog.Visible = True
         fElemento.lblDataCloud.Visible = True
 
-        If fElemento.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If fElemento.ShowDialog() <> DialogResult.OK Then
+            fElemento.Dispose()
+            Exit Sub
+        End If
         Cursor = Cursors.WaitCursor
 
         ' Every apostrophe in the XML becomes an acute accent before upload, so the stored copy
@@ -75,7 +78,10 @@ Partial Public Class ctrCloud
         Dim esito As String
         ' Passing the existing guid makes this an edit of that element. An empty result means
         ' success.
+        Err.Clear()
         esito = _ws.Elementi_Add(pUserName, pPwd, fElemento.txtnome.Text, fElemento.txtDescrizione.Text, xml, fElemento.Distribuzione_Get, tipo, fElemento.TimeStamp(), Programma.NomeProgrammaSenzaEpiX(""), "PROGETTISTA", 0, True, guid, fElemento.immagine, fElemento.txtChiavi.Text, percorso)
+        If Err.Number <> 0 Then esito = Err.Number.ToString()
+        fElemento.Dispose()
 
         If esito <> "" Then
             MsgBox(My.Resources.Errore_durante_la_creazione_de, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
@@ -154,7 +160,12 @@ Partial Public Class ctrCloud
         ' Only the author may delete. Other users only get a message.
         If elemento.Autore Then
             If MsgBox(My.Resources.Elimino & elemento.Nome & "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
+            Err.Clear()
             _ws.Elementi_Elimina(pUserName, pPwd, GUIDElemento)
+            If Err.Number <> 0 Then
+                MsgBox(My.Resources.Errore_durante_la_comunicazion, MsgBoxStyle.Information, My.Resources.Attenzione)
+                Exit Sub
+            End If
             ' The node is removed locally right after the delete call, and then the list is
             ' reloaded.
             AdvTreeElementi.SelectedNode.Remove()

@@ -497,6 +497,7 @@ Partial Public Class ctrCloud
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The same apostrophe replacement as for a new element.
             xml = xml.Replace("'", "´")
+            Err.Clear()
             Dim ris As String = _
                 _ws.Elementi_Add(pUserName, _
                                  pPwd, _
@@ -508,12 +509,14 @@ Partial Public Class ctrCloud
                                  frm.TimeStamp, _
                                  Programma.NomeProgrammaSenzaEpiX(""), _
                                  "PROGETTISTA", 0, True, guid, frm.immagine, frm.txtChiavi.Text, percorso)
+            If Err.Number <> 0 Then ris = Err.Number.ToString()
             If ris <> "" Then
                 MsgBox(My.Resources.Errore_durante_la_creazione_de, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
             Else
                 MsgBox(My.Resources.Elemento_condiviso, MsgBoxStyle.Information, My.Resources.Attenzione)
             End If
         End If
+        frm.Dispose()
     End Sub
 #End Region
 
