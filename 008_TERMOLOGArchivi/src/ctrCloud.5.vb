@@ -37,8 +37,7 @@ Partial Public Class ctrCloud
 
     Private Sub Elemento_Mostra(Optional ByVal LaGuid As String = "")
         ' With Resume Next, each failing statement is skipped. If the fetch fails and pElemento
-        ' stays Nothing, every later line that reads it is skipped, but the panel is still shown
-        ' and the cursor is still restored.
+        ' stays Nothing, the cursor is restored and the panel is not shown.
         On Error Resume Next
         ' There is nothing to show when no GUID is passed and no node is selected.
         If LaGuid = "" And AdvTreeElementi.SelectedNode Is Nothing Then Exit Sub
@@ -58,6 +57,11 @@ Partial Public Class ctrCloud
         End If
         pElemento = Nothing
         pElemento = _ws.Elemento_GetElemento(pUserName, pPwd, LaGuid_, False)
+        If pElemento Is Nothing Then
+            txtCerca.Visible = True
+            Cursor = Cursors.Arrow
+            Exit Sub
+        End If
 
         pctImmagineElemento.Image = Nothing
         pctImmagineElemento.Image = Strumenti.Immagini.DecodeImage(pElemento.Immagine)
@@ -131,8 +135,9 @@ Partial Public Class ctrCloud
 
         Dim el As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, laGuid, False)
         If Not el Is Nothing Then
+            Err.Clear()
             _ws.Elementi_LIKE(pUserName, pPwd, laGuid)
-            pElemento.nLike += 1
+            If Err.Number = 0 Then pElemento.nLike += 1
         Else
             MsgBox(My.Resources.Errore_durante_la_comunicazion, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
@@ -149,8 +154,9 @@ Partial Public Class ctrCloud
 
         Dim el As Strumenti.it.logical.www4.ElementoCommunity = _ws.Elemento_GetElemento(pUserName, pPwd, laGuid, False)
         If Not el Is Nothing Then
+            Err.Clear()
             _ws.Elementi_UNLIKE(pUserName, pPwd, laGuid)
-            pElemento.nUnLike -= 1
+            If Err.Number = 0 Then pElemento.nUnLike += 1
         Else
             MsgBox(My.Resources.Errore_durante_la_comunicazion, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
@@ -163,8 +169,7 @@ Partial Public Class ctrCloud
     Private Sub Utente_ScaricaImmagine()
         On Error Resume Next
         Dim utente As Strumenti.it.logical.www4.Utente = _ws.Utente_Get(pUserName, pPwd)
-        pctUtente.Image = My.Resources.accedi
-        pctUtente.SizeMode = PictureBoxSizeMode.CenterImage
+        Utente_ImpostaImmagine(My.Resources.accedi, PictureBoxSizeMode.CenterImage)
         If utente.Id > 0 Then
             If utente.Immagine <> "" Then
                 Dim img As Image = Strumenti.Immagini.DecodeImage(utente.Immagine)
@@ -173,9 +178,17 @@ Partial Public Class ctrCloud
                 img.Save(Strumenti.Programma.Nome_ImmagineAccount, Imaging.ImageFormat.Jpeg)
             End If
             pNickName = utente.NickName
-            pctUtente.Image = Strumenti.Immagini.CaricaImmagine(Strumenti.Programma.Nome_ImmagineAccount)
-            pctUtente.SizeMode = PictureBoxSizeMode.Zoom
+            Utente_ImpostaImmagine(Strumenti.Immagini.CaricaImmagine(Strumenti.Programma.Nome_ImmagineAccount), PictureBoxSizeMode.Zoom)
         End If
+    End Sub
+
+    Private Sub Utente_ImpostaImmagine(ByVal img As Image, ByVal modo As PictureBoxSizeMode)
+        If pctUtente.InvokeRequired Then
+            pctUtente.Invoke(New Action(Of Image, PictureBoxSizeMode)(AddressOf Utente_ImpostaImmagine), img, modo)
+            Exit Sub
+        End If
+        pctUtente.Image = img
+        pctUtente.SizeMode = modo
     End Sub
 
     ''' <summary>
