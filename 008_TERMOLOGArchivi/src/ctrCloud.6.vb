@@ -430,7 +430,8 @@ Partial Public Class ctrCloud
     ''' Missing credentials exit with 0 before any call.
     ''' </summary>
     Public Shared Function Sincronizza_PannelliSolari() As Integer
-        On Error Resume Next
+        Dim errore As Boolean = False
+        On Error GoTo Gestione_Errore
 
         Dim usr As String = ""
         Dim pwd As String = ""
@@ -469,9 +470,9 @@ Partial Public Class ctrCloud
 
 
         ' A Nothing result still stamps the current time as the last sync, with a count of 0, and
-        ' nothing local is read.
+        ' nothing local is read; a failed call stamps nothing.
         If elenco_cloud Is Nothing Then
-            If Not laCloud Is Nothing Then
+            If Not laCloud Is Nothing AndAlso Not errore Then
 
                 SetDataUltimaSincronizzazioneSqlCE(Now, "pannellisolari", contad.ToString)
             End If
@@ -605,13 +606,16 @@ Partial Public Class ctrCloud
         End If
         LogWriter.Log.WriteMessage($"End Sync {SqlCodeEnum.PANNELLO_SOLARE.ToString}: {""}", TraceEventType.Information)
 
-        If Not laCloud Is Nothing Then
+        If Not laCloud Is Nothing AndAlso Not errore Then
             ' The returned count adds uploads, downloads and local deletions. The same count is
             ' stored with the sync time.
             SetDataUltimaSincronizzazioneSqlCE(Now, "pannellisolari", contad.ToString)
         End If
         Return contad
 
+Gestione_Errore:
+        errore = True
+        Resume Next
 
     End Function
 #End Region

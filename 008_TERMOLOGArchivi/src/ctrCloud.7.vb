@@ -16,8 +16,9 @@ Partial Public Class ctrCloud
     ''' </summary>
     Public Shared Function Sincronizza_PannelliFotovoltaici() As Integer
         ' Any failing statement is skipped and the sync carries on. A single failed upload,
-        ' download or delete therefore does not stop the rest, and the sync date is still stored.
-        On Error Resume Next
+        ' download or delete therefore does not stop the rest, but the sync date is not stored.
+        Dim errore As Boolean = False
+        On Error GoTo Gestione_Errore
 
 
         Dim dig As DateTime = GetDataUltimaSincronizzazioneSqlCE("pannellifotovoltaici")
@@ -39,8 +40,8 @@ Partial Public Class ctrCloud
 
             'effettuo upload della ultima modifica
             Dim lista() As Strumenti.it.logical.www4.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "PANNELLO_FOTOVOLTAICO", market, True)
-            ' A Nothing list skips all local work. The sync date is still stored with a count of
-            ' 0.
+            ' A Nothing list skips all local work. Unless the call failed, the sync date is still
+            ' stored with a count of 0.
             If (Not lista Is Nothing) Then
 
                 LogWriter.Log.WriteMessage($"Start Sync PANNELLO_FOTOVOLTAICO: {""}", TraceEventType.Information)
@@ -208,10 +209,10 @@ Partial Public Class ctrCloud
             End If
 
 
-            ' ws is Nothing only when creating the service failed. In that case the last sync date
-            ' is left unchanged. Otherwise the date is stored even when the list was empty or the
-            ' credentials call returned nothing useful.
-            If (Not ws Is Nothing) Then
+            ' ws is Nothing only when creating the service failed. In that case, or when a statement
+            ' failed, the last sync date is left unchanged. Otherwise the date is stored even when
+            ' the list was empty or the credentials call returned nothing useful.
+            If (Not ws Is Nothing) AndAlso Not errore Then
                 ' The local current time becomes the cut-off passed to Elementi_GetModificati on
                 ' the next run. The count is kept as the note.
                 SetDataUltimaSincronizzazioneSqlCE(Now, "pannellifotovoltaici", countSync.ToString)
@@ -219,6 +220,10 @@ Partial Public Class ctrCloud
         End If
 
         Return countSync
+
+Gestione_Errore:
+        errore = True
+        Resume Next
 
     End Function
 
@@ -228,7 +233,8 @@ Partial Public Class ctrCloud
     ''' kept in Id.
     ''' </summary>
     Public Shared Function Sincronizza_Combustibili() As Integer
-        On Error Resume Next
+        Dim errore As Boolean = False
+        On Error GoTo Gestione_Errore
 
 
         Dim dig As DateTime = GetDataUltimaSincronizzazioneSqlCE("combustibili")
@@ -396,14 +402,18 @@ Partial Public Class ctrCloud
             End If
 
 
-            If (Not ws Is Nothing) Then
+            If (Not ws Is Nothing) AndAlso Not errore Then
                 ' The stored time is the next run's cut-off. It is written only when the service
-                ' object exists.
+                ' object exists and no statement failed.
                 SetDataUltimaSincronizzazioneSqlCE(Now, "combustibili", countSync.ToString)
             End If
         End If
 
         Return countSync
+
+Gestione_Errore:
+        errore = True
+        Resume Next
 
     End Function
     ''' <summary>
@@ -411,7 +421,8 @@ Partial Public Class ctrCloud
     ''' a shared connection, so only deletion opens one here.
     ''' </summary>
     Public Shared Function Sincronizza_Anagrafiche() As Integer
-        On Error Resume Next
+        Dim errore As Boolean = False
+        On Error GoTo Gestione_Errore
 
 
         Dim dig As DateTime = GetDataUltimaSincronizzazioneSqlCE("anagrafiche")
@@ -572,13 +583,18 @@ Partial Public Class ctrCloud
 
             End If
 
-            If (Not ws Is Nothing) Then
-                ' The sync time is stored only when the service object was created.
+            If (Not ws Is Nothing) AndAlso Not errore Then
+                ' The sync time is stored only when the service object was created and no
+                ' statement failed.
                 SetDataUltimaSincronizzazioneSqlCE(Now, "anagrafiche", countSync.ToString)
             End If
         End If
 
         Return countSync
+
+Gestione_Errore:
+        errore = True
+        Resume Next
 
     End Function
 

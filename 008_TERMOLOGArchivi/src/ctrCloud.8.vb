@@ -25,7 +25,8 @@ Partial Public Class ctrCloud
         ' Any failing statement is skipped and execution carries on with the next one. A failed
         ' web or database call therefore does not stop the sync, and the function returns the
         ' count it had reached.
-        On Error Resume Next
+        Dim erroreSync As Boolean = False
+        On Error GoTo GestioneErrore
 
         Dim username As String
         Dim password As String
@@ -182,12 +183,16 @@ Partial Public Class ctrCloud
 
             End If
 
-            ' wsclass is Nothing only if creating it failed. Otherwise the sync time moves to Now,
-            ' and this also happens when no remote list came back.
-            If wsclass IsNot Nothing Then
+            ' wsclass is Nothing only if creating it failed. Otherwise, unless a statement failed,
+            ' the sync time moves to Now, and this also happens when no remote list came back.
+            If wsclass IsNot Nothing AndAlso Not erroreSync Then
                 SetDataUltimaSincronizzazione(Now, "materiali", Sincronizza_Materiali.ToString)
             End If
         End If
+        Exit Function
+GestioneErrore:
+        erroreSync = True
+        Resume Next
     End Function
 #End Region
 
@@ -198,7 +203,8 @@ Partial Public Class ctrCloud
     ''' each download.
     ''' </summary>
     Public Shared Function Sincronizza_Opache() As Integer 'integer
-        On Error Resume Next
+        Dim erroreSync As Boolean = False
+        On Error GoTo GestioneErrore
 
         Dim username As String
         Dim password As String
@@ -343,12 +349,16 @@ Partial Public Class ctrCloud
 
             End If
 
-            If wsclass IsNot Nothing Then
+            If wsclass IsNot Nothing AndAlso Not erroreSync Then
                 SetDataUltimaSincronizzazione(Now, "opache", Sincronizza_Opache.ToString)
             End If
 
         End If
 
+        Exit Function
+GestioneErrore:
+        erroreSync = True
+        Resume Next
     End Function
 #End Region
 
@@ -359,7 +369,8 @@ Partial Public Class ctrCloud
     ''' codiciPonteBase, and removes the element image after each download.
     ''' </summary>
     Public Shared Function Sincronizza_PontiTermici() As Integer 'integer
-        On Error Resume Next
+        Dim erroreSync As Boolean = False
+        On Error GoTo GestioneErrore
 
         Dim username As String
         Dim password As String
@@ -509,12 +520,16 @@ Partial Public Class ctrCloud
                 Strumenti.LogWriter.Log.WriteMessage($"End Sync PONTITERMICI: {""}", TraceEventType.Information)
             End If
 
-            If wsclass IsNot Nothing Then
+            If wsclass IsNot Nothing AndAlso Not erroreSync Then
                 SetDataUltimaSincronizzazione(Now, "pontitermici", Sincronizza_PontiTermici.ToString)
             End If
 
         End If
 
+        Exit Function
+GestioneErrore:
+        erroreSync = True
+        Resume Next
     End Function
 #End Region
 
