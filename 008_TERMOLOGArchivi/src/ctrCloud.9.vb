@@ -27,7 +27,8 @@ Partial Public Class ctrCloud
     ''' the next one.
     ''' </summary>
     Public Shared Function Sincronizza_Precalcolate() As Integer
-        On Error Resume Next
+        Dim errore As Boolean = False
+        On Error GoTo Gestione_Errore
         Dim pUserName As String
         Dim pPassword As String
         Dim pDataUltimaSincronizzazione As Date = GetDataUltimaSincronizzazione("precalcolate")
@@ -192,9 +193,9 @@ Partial Public Class ctrCloud
                 LogWriter.Log.WriteMessage(String.Format("End Sync PRECALCOLATE: {0}", ""), TraceEventType.Information)
             End If
 
-            ' The sync date is set to Now only when credentials exist. The next run passes it to
-            ' Elementi_GetModificati and RetrieveFromDBFastLite.
-            If _ws IsNot Nothing Then
+            ' The sync date is set to Now only when credentials exist and no statement failed. The
+            ' next run passes it to Elementi_GetModificati and RetrieveFromDBFastLite.
+            If _ws IsNot Nothing AndAlso Not errore Then
                 SetDataUltimaSincronizzazione(Now, "precalcolate", conta.ToString)
             End If
         End If
@@ -202,13 +203,18 @@ Partial Public Class ctrCloud
         ' Returns uploads plus downloads plus deletions. Returns 0 when no credentials are stored.
         Return conta
 
+Gestione_Errore:
+        errore = True
+        Resume Next
+
     End Function
     ''' <summary>
     ''' Same procedure as Sincronizza_Precalcolate, but for type "SERRAMENTO". It has its own sync
     ''' date key "finestre" and its own list of Ids written without update.
     ''' </summary>
     Public Shared Function Sincronizza_Finestre() As Integer
-        On Error Resume Next
+        Dim errore As Boolean = False
+        On Error GoTo Gestione_Errore
         Dim pUserName As String
         Dim pPassword As String
         ' Ids in this list are written with writeOnDB's second argument False instead of True. The
@@ -355,12 +361,16 @@ Partial Public Class ctrCloud
                 LogWriter.Log.WriteMessage(String.Format("End Sync FINESTRE: {0}", ""), TraceEventType.Information)
             End If
 
-            If _ws IsNot Nothing Then
+            If _ws IsNot Nothing AndAlso Not errore Then
                 SetDataUltimaSincronizzazione(Now, "finestre", conta.ToString)
             End If
         End If
 
         Return conta
+
+Gestione_Errore:
+        errore = True
+        Resume Next
 
     End Function
 #End Region
@@ -557,22 +567,22 @@ Partial Public Class ctrCloud
                 pListaElementiPagina(i).Percorso = fromTipoToPercorso(pListaElementiPagina(i).Tipo)
             Else
                 If pListaElementiPagina(i).Percorso.ToLower.StartsWith("parete/") Then
-                    pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("Parete/", "Pareti/")
+                    pListaElementiPagina(i).Percorso = Strings.Replace(pListaElementiPagina(i).Percorso, "Parete/", "Pareti/", 1, -1, CompareMethod.Text)
                 Else
                     If pListaElementiPagina(i).Percorso.ToLower.StartsWith("pavimento/") Then
-                        pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("Pavimento/", "Pavimenti/")
+                        pListaElementiPagina(i).Percorso = Strings.Replace(pListaElementiPagina(i).Percorso, "Pavimento/", "Pavimenti/", 1, -1, CompareMethod.Text)
                     Else
                         If pListaElementiPagina(i).Percorso.ToLower.StartsWith("soffitto/") Then
-                            pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("Soffitto/", "Soffitti/")
+                            pListaElementiPagina(i).Percorso = Strings.Replace(pListaElementiPagina(i).Percorso, "Soffitto/", "Soffitti/", 1, -1, CompareMethod.Text)
                         Else
                             If pListaElementiPagina(i).Percorso.ToLower.StartsWith("copertura/") Then
-                                pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("Copertura/", "Coperture/")
+                                pListaElementiPagina(i).Percorso = Strings.Replace(pListaElementiPagina(i).Percorso, "Copertura/", "Coperture/", 1, -1, CompareMethod.Text)
                             Else
                                 If pListaElementiPagina(i).Percorso.ToLower.StartsWith("cassonetto/") Then
-                                    pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("Cassonetto/", "Cassonetti/")
+                                    pListaElementiPagina(i).Percorso = Strings.Replace(pListaElementiPagina(i).Percorso, "Cassonetto/", "Cassonetti/", 1, -1, CompareMethod.Text)
                                 Else
                                     If pListaElementiPagina(i).Percorso.ToLower.StartsWith("porta/") Then
-                                        pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("Porta/", "Porte/")
+                                        pListaElementiPagina(i).Percorso = Strings.Replace(pListaElementiPagina(i).Percorso, "Porta/", "Porte/", 1, -1, CompareMethod.Text)
                                     Else
                                         If pListaElementiPagina(i).Percorso.Contains("\") Then
                                             pListaElementiPagina(i).Percorso = pListaElementiPagina(i).Percorso.Replace("\", "/")
@@ -593,6 +603,11 @@ Partial Public Class ctrCloud
         ' With more than 100 elements on the page, the button is forced checked and disabled. Tag
         ' is "A" only while Checked is being set, so a handler fired by that change can tell it
         ' apart from a user click.
+        Me.Invoke(New System.Windows.Forms.MethodInvoker(AddressOf AggiornaButtonX4))
+
+    End Sub
+
+    Private Sub AggiornaButtonX4()
         If pListaElementiPagina.Count > 100 Then
             ButtonX4.Tag = "A"
             ButtonX4.Checked = True
