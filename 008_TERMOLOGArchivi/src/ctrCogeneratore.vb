@@ -126,7 +126,9 @@ Public Class ctrCogeneratore
             End If
             collezioneAccumuli = Nothing
         End If
+        RemoveHandler Me.cmbAccumulo.SelectedIndexChanged, AddressOf cmbAccumulo_SelectedIndexChanged
         Me.cmbAccumulo.SelectedIndex = 0
+        AddHandler Me.cmbAccumulo.SelectedIndexChanged, AddressOf cmbAccumulo_SelectedIndexChanged
 
         'carica combo curve prestazionali
         Me.cmbCurvePrestazionali.Items.Clear()
@@ -307,8 +309,8 @@ Public Class ctrCogeneratore
             Exit Function
         End If
 
-        ' Temperatures are checked only when PanelModulante is enabled, and must be positive.
-        If Me.PanelModulante.Enabled Then
+        ' Temperatures are checked only with variable-load curves (PanelModulante shown), and must be positive.
+        If Me.cmbCurvePrestazionali.SelectedIndex = 1 Then
             If Not IsNumeric(Me.txtTL.Text) OrElse CDbl(Me.txtTL.Text) <= 0 Then
                 MsgBox(My.Resources.Il_valore_della_temperatura_di, MsgBoxStyle.Information, "TERMOLOG")
                 Me.txtTL.Focus()

@@ -99,7 +99,9 @@ Public Class ctrCogeneratore
       cmbAccumulo.Items.Add("Esterno")
       cmbAccumulo.Items.Add("Interno")
     End If
+    RemoveHandler cmbAccumulo.SelectedIndexChanged, AddressOf cmbAccumulo_SelectedIndexChanged
     cmbAccumulo.SelectedIndex = 0
+    AddHandler cmbAccumulo.SelectedIndexChanged, AddressOf cmbAccumulo_SelectedIndexChanged
     AccumuliAssociatiCogeneratore = Nothing
     '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
 
@@ -276,7 +278,7 @@ Public Class ctrCogeneratore
       txtPotEle.Focus()
       Exit Function
     End If
-    If PanelModulante.Enabled Then
+    If cmbCurvePrestazionali.SelectedIndex = 1 Then
       If Not IsNumeric(txtTL.Text) OrElse CDbl(txtTL.Text) <= 0 Then
         MsgBox(My.Resources.Il_valore_della_temperatura_di, MsgBoxStyle.Information, "TERMOLOG")
         txtTL.Focus()
