@@ -52,6 +52,7 @@ Public Class ctrDisegnoOpaca
       Aggiorna()
     Else
       StrutturaInDisegno.RettangoloSuStratoNumero = 0
+      Aggiorna()
     End If
   End Sub
 
@@ -109,7 +110,9 @@ Public Class ctrDisegnoOpaca
 
 
     ' assegno allo Graphics buffer i bordi bufferizzati
-    contestoSTRU = contextSTRU.Allocate(Me.CreateGraphics(), New Rectangle(0, 0, PicStruttura.Width, PicStruttura.Height))
+    Using gTarget As Graphics = Me.CreateGraphics()
+      contestoSTRU = contextSTRU.Allocate(gTarget, New Rectangle(0, 0, PicStruttura.Width, PicStruttura.Height))
+    End Using
 
     contestoSTRU.Graphics.Clear(Color.White)
 
@@ -247,7 +250,7 @@ Public Class ctrDisegnoOpaca
   End Sub
 
   Private Sub PicStruttura_DragDrop(sender As Object, e As DragEventArgs) Handles PicStruttura.DragDrop
-    On Error Resume Next
+    On Error GoTo FineDrop
 
     Dim px As Single, py As Single
     ' DragEventArgs carries screen coordinates, so they are converted to the picture box's client
@@ -256,9 +259,9 @@ Public Class ctrDisegnoOpaca
       px = .X
       py = .Y
     End With
-    ' This is the zero-based index into Materiali: -1 means the drop fell outside every layer.
+    ' This is the zero-based index into Materiali: a negative value means the drop fell outside every layer.
     Dim indiceStrato As Integer = Struttura_HitTestStrato(px, py) - 1
-    If indiceStrato = -1 Then Exit Sub
+    If indiceStrato < 0 Then Exit Sub
 
     If e.Data.GetDataPresent(DataFormats.Text) = False Then Exit Sub
     Dim dataString As String = CStr(e.Data.GetData(DataFormats.Text))
@@ -284,7 +287,7 @@ Public Class ctrDisegnoOpaca
           End If
         End If
       End If
-      material.writeOnDB(nomeDb, False, False, Nothing)
+      If Not material.writeOnDB(nomeDb, False, False, Nothing) Then Exit Sub
       ' The same four values are copied onto the in-memory layer so the redraw matches the
       ' database without reloading the structure.
       StrutturaInDisegno.Struttura.Materiali(indiceStrato).ColoreLinea = material.ColoreLinea
@@ -296,6 +299,7 @@ Public Class ctrDisegnoOpaca
       Dim args = New EventArgsElementoSelezionato(indiceStrato + 1, indiceStrato)
       RaiseEvent AggiornatoMateriale(Me, args)
     End If
+FineDrop:
   End Sub
 #End Region
 
