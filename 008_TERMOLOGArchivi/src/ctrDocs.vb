@@ -22,7 +22,7 @@ Public Class ctrDocs
             docs.Add(doc)
         Next
         docs.writeFromDB(NomeDB, IdElemento, Elemento)
-        Modificato = False
+        If Err.Number = 0 Then Modificato = False
     End Sub
 
     ''' <summary>
