@@ -59,15 +59,12 @@ Public Class ctrElementoAnagrafico
         ' A failing statement is skipped and the next one runs, so the card may end up only partly
         ' filled.
         On Error Resume Next
-        Dim Seleziona As Integer
+        Dim Seleziona As Integer = -1
         Seleziona = TERMOLOG.Archivi.Anagrafiche.helperPersone.SelezionaAnagrafica(Me.Persona)
         If Seleziona <> -1 Then
             ' Reset sets Id to 0, so it must run before the new Id is stored.
             Me.Reset()
             Me.Id = Seleziona
-            ' Raised right after Reset and before the labels are refilled, so handlers see the new
-            ' Id but empty name, address and phone.
-            RaiseEvent Selezionato(Me, New EventArgs())
             Me.lblIndirizzo.Text = Persona.Indirizzo
             If Persona.Impresa Then
                 lblNome.Text = Persona.RagioneSociale
@@ -77,6 +74,9 @@ Public Class ctrElementoAnagrafico
             Me.lblTelefono.Text = Me.Persona.Telefono
             Me.lblTitolo.ForeColor = Drawing.Color.Black
             Me.LinkLabel1.Visible = True
+            ' Raised after the labels are refilled, so handlers see the new Id, name, address and
+            ' phone.
+            RaiseEvent Selezionato(Me, New EventArgs())
         End If
 
     End Sub
