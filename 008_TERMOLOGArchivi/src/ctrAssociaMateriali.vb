@@ -78,8 +78,9 @@ Public Class ctrAssociaMateriali
             Dim n As DevComponents.AdvTree.Node
             n = e.Data.GetData("DevComponents.AdvTree.Node")
             Dim mat As New Elementi.Materiale
-            Dim idmat As Integer = CInt(n.Tag)
-            ' Nodes whose Tag is not a positive id are not materials and are ignored.
+            ' A starred material carries its id negated, so the sign is removed; a Tag of 0 is
+            ' not a material and is ignored.
+            Dim idmat As Integer = Math.Abs(CInt(n.Tag))
             If idmat > 0 Then
                 mat.RetrieveFromId(Strumenti.Programma.Nome_db, idmat, True)
                 ' rilevo la posizione della cella

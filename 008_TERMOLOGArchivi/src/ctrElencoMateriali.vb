@@ -43,9 +43,8 @@ Public Class ctrElencoMateriali
         End Get
         Set(ByVal value As String)
             _nomeDB = value
-            ' Only Programma.Nome_db is lower-cased, so this is true only when value arrives
-            ' already in lower case.
-            pLavoroSuArchivio = (Programma.Nome_db.ToLower = _nomeDB)
+            ' The names are compared without regard to case.
+            pLavoroSuArchivio = String.Equals(Programma.Nome_db, _nomeDB, StringComparison.OrdinalIgnoreCase)
             RiempiNorme()
         End Set
     End Property
@@ -351,8 +350,8 @@ Public Class ctrElencoMateriali
                     NC.Text = r!categoria.ToString
                     NC.Name = "CATE_LOG_" & r!categoria
                     NC.Style = pStileCategoria
-                    ' Categories carry Tag -1, so GetIDMateriale and GetNomeMateriale return 0 and
-                    ' "" for them.
+                    ' Categories carry Tag -1; GetIDMateriale and GetNomeMateriale recognise them by
+                    ' name and return 0 and "" for them.
                     NC.Tag = -1
                     NC.Image = My.Resources.Folder_16x16
                     AdvTree1.Nodes.Add(NC)
@@ -462,7 +461,7 @@ Public Class ctrElencoMateriali
     Public Function FindMateriale(ByVal nome As String) As Boolean
         On Error Resume Next
 
-        ' Text search can also hit a category node, whose Tag then makes GetIDMateriale return 0.
+        ' Text search can also hit a category node, whose name then makes GetIDMateriale return 0.
         Dim elem = AdvTree1.FindNodeByText(nome)
         If elem Is Nothing Then Return False
 
@@ -476,10 +475,9 @@ Public Class ctrElencoMateriali
         If AdvTree1.SelectedNode Is Nothing Then Return 0
 
         Dim id As Integer = AdvTree1.SelectedNode.Tag
-        ' A negative Tag returns 0, so the sign has to be removed first to get the ID of a starred
-        ' material.
-        If id < 0 Then Return 0
-        Return id
+        ' Category nodes return 0; a starred material's negative Tag has its sign removed.
+        If AdvTree1.SelectedNode.Name.StartsWith("CATE_LOG_") Then Return 0
+        Return Math.Abs(id)
     End Function
 
     Public Function GetNomeMateriale() As String
@@ -488,7 +486,7 @@ Public Class ctrElencoMateriali
             GetNomeMateriale = ""
         Else
             Dim id As Integer = AdvTree1.SelectedNode.Tag
-            If id < 0 Then
+            If AdvTree1.SelectedNode.Name.StartsWith("CATE_LOG_") Then
                 GetNomeMateriale = ""
             Else
                 GetNomeMateriale = AdvTree1.SelectedNode.Text

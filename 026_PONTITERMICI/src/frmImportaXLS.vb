@@ -51,12 +51,12 @@ Public Class frmImportaXLS
 
         On Error Resume Next
 
-        ' Only tree nodes are accepted. Their Tag must hold an archived material id greater than
-        ' zero.
+        ' Only tree nodes are accepted. Their Tag must hold an archived material id, negated for a
+        ' starred one.
         If e.Data.GetDataPresent("DevComponents.AdvTree.Node", True) Then
             Dim dragNode As DevComponents.AdvTree.Node = CType(e.Data.GetData("DevComponents.AdvTree.Node"), DevComponents.AdvTree.Node)
             Dim mat As New Elementi.Materiale
-            Dim IDmat As Integer = dragNode.Tag
+            Dim IDmat As Integer = Math.Abs(CInt(dragNode.Tag))
             If IDmat > 0 Then
                 mat.RetrieveFromId(Strumenti.Programma.Nome_db, IDmat, True)
                 Dim cell_pos As New Point() 'Mi serve per determinare la posizione del cursore all'interno della griglia.
