@@ -69,7 +69,8 @@ Public Class ctrElencoStrutture
             On Error Resume Next
             If AdvTree1.SelectedNode Is Nothing Then Return Nothing
             Dim s As New TERMOLOG.Archivi.Elementi.Opaca
-            Dim k As Integer = AdvTree1.SelectedNode.Tag
+            If AdvTree1.SelectedNode.Parent Is Nothing Then Return Nothing
+            Dim k As Integer = Math.Abs(CInt(AdvTree1.SelectedNode.Tag))
             If k = 0 Then Return Nothing
             s.RetrieveFromId(nomeDB, k, False, Nothing)
             Return s
@@ -225,9 +226,8 @@ Public Class ctrElencoStrutture
         End If
 
         If IDMateriale > 0 Then
-            AdvTree1.Nodes.Find("M" & IDMateriale.ToString, True)(0).Parent.Parent.Expand()
-            AdvTree1.Nodes.Find("M" & IDMateriale.ToString, True)(0).Parent.Expand()
-            AdvTree1.SelectedNode = AdvTree1.Nodes.Find("M" & IDMateriale.ToString, True)(0)
+            AdvTree1.Nodes.Find("S" & IDMateriale.ToString, True)(0).Parent.Expand()
+            AdvTree1.SelectedNode = AdvTree1.Nodes.Find("S" & IDMateriale.ToString, True)(0)
             AdvTree1.SelectedNode.EnsureVisible()
         End If
 
@@ -276,7 +276,7 @@ Public Class ctrElencoStrutture
 
     Public Function FindMateriale(id As Integer) As Boolean
         On Error Resume Next
-        Dim k As String = "M" & id.ToString
+        Dim k As String = "S" & id.ToString
         Dim nn As DevComponents.AdvTree.Node = AdvTree1.FindNodeByName(k)
 
         If nn Is Nothing Then
@@ -304,8 +304,9 @@ Public Class ctrElencoStrutture
     Public Function GetIDMateriale() As Integer
         On Error Resume Next
         If AdvTree1.SelectedNode Is Nothing Then Return 0
-        Dim k As Integer = AdvTree1.SelectedNode.Tag
-        ' Any negative tag, such as the -1 on category nodes, is returned as 0.
+        If AdvTree1.SelectedNode.Parent Is Nothing Then Return 0
+        Dim k As Integer = Math.Abs(CInt(AdvTree1.SelectedNode.Tag))
+        ' Category nodes return 0; favourites store the negated id, so the sign is dropped.
         If k < 0 Then k = 0
         Return k
     End Function
@@ -313,8 +314,9 @@ Public Class ctrElencoStrutture
     Public Function GetNomeMateriale() As String
         On Error Resume Next
         If AdvTree1.SelectedNode Is Nothing Then Return ""
-        Dim k As Integer = AdvTree1.SelectedNode.Tag
-        ' Returns "" for any negative tag, such as the -1 on category nodes.
+        If AdvTree1.SelectedNode.Parent Is Nothing Then Return ""
+        Dim k As Integer = Math.Abs(CInt(AdvTree1.SelectedNode.Tag))
+        ' Returns "" for category nodes, which have no parent.
         If k < 0 Then Return ""
         Return AdvTree1.SelectedNode.Text
     End Function
@@ -336,6 +338,7 @@ Public Class ctrElencoStrutture
         PreferitoToolStripMenuItem.Enabled = False
         If AdvTree1.SelectedNode Is Nothing Then Exit Sub
         If AdvTree1.SelectedNode.Name.StartsWith("CATE_LOG_") Then Exit Sub
+        If AdvTree1.SelectedNode.Parent Is Nothing Then Exit Sub
         Dim k As Integer = Math.Abs(AdvTree1.SelectedNode.Tag)
         ModificaToolStripMenuItem.Enabled = True
         PreferitoToolStripMenuItem.Enabled = True
