@@ -100,10 +100,10 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
     Public Function RegistraGeneratore() As Boolean
 
         'ritorna true se tutto è andato bene
-        On Error Resume Next
+        On Error GoTo ErroreRegistrazione
 
-        ' Set before the assignments. With On Error Resume Next, a failing assignment does not
-        ' change it.
+        ' Set before the assignments. A failing assignment sets it to False and the remaining
+        ' assignments still run.
         RegistraGeneratore = True
 
         istanzaGeneratore.Marca = controlloStringaDaRegistrare(txtMarca.Text, False)
@@ -125,6 +125,11 @@ Public Class ctrGEN_DatiAggiuntiviDocumenti
 
         ' Saved values become the new baseline for Modificato.
         dataListener.ResetListener()
+        Exit Function
+
+ErroreRegistrazione:
+        RegistraGeneratore = False
+        Resume Next
 
     End Function
 
