@@ -70,9 +70,8 @@ Public Class ctrGraficoPerditePortate
     End Sub
     Private Sub Grafico()
         On Error Resume Next
-        If Kv001 Is Nothing AndAlso Kv001.Count = 0 AndAlso Csi Is Nothing AndAlso Csi.Count = 0 Then Exit Sub
-
         Chart1.Series.Clear()
+        If (Kv001 Is Nothing OrElse Kv001.Count = 0) AndAlso (Csi Is Nothing OrElse Csi.Count = 0) Then Exit Sub
 
         Dim PerditaB As Double
         Dim PerditaP As Double
