@@ -116,10 +116,12 @@ Public Class ctrGraficoPerditeTemperatura
         serie.BorderWidth = 2
         Chart1.Series.Add(serie)
 
-        ' If every point was skipped, the limits fall back to 0, and the next check turns them
-        ' into a 0.01 to 1 range.
+        ' If every point was skipped, the limits fall back to 0, and the next check turns the loss
+        ' limits into a 0.01 to 1 range.
         If lSommaMax = Double.MinValue Then lSommaMax = 0
         If lSommaMin = Double.MaxValue Then lSommaMin = 0
+        If lTempMax = Double.MinValue Then lTempMax = 0
+        If lTempMin = Double.MaxValue Then lTempMin = 0
 
         If Chart1.Series.Count = 0 Then Exit Sub
         If lSommaMax <= 0 Then
