@@ -345,6 +345,7 @@ Public Class ctrInterpretaClipboard
   End Sub
 
   Private Sub btnIncolla_Click(sender As Object, e As EventArgs) Handles btnIncolla.Click
+    txtClipboard.Text = My.Computer.Clipboard.GetText()
     New_Load()
   End Sub
 
@@ -370,6 +371,8 @@ Public Class ctrInterpretaClipboard
 
       If val = foglio(r, c).ChoiceList(1).ToString Then
         colonnaTesto = c
+      ElseIf colonnaTesto = c Then
+        colonnaTesto = 0
       End If
 
       ' Cells from row 2 down switch type: text for the name column, currency with the value
