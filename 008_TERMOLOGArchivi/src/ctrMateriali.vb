@@ -170,9 +170,9 @@ Public Class ctrMateriali
 
                 Case 1 'ricerca per preferiti
                     If searchAll Then
-                        mioCmd.CommandText = "SELECT idmateriale,categoria,descrizione,norma FROM Materiali WHERE Visibile=1 AND Preferito=true AND Categoria=@Categoria ORDER BY " & vOrdina
+                        mioCmd.CommandText = "SELECT idmateriale,categoria,descrizione,norma FROM Materiali WHERE Visibile=1 AND Preferito=1 AND Categoria=@Categoria ORDER BY " & vOrdina
                     Else
-                        mioCmd.CommandText = "SELECT idmateriale,categoria,descrizione,norma FROM Materiali WHERE Visibile=1 AND Preferito=true AND Descrizione like @Cerca AND Categoria=@Categoria ORDER BY " & vOrdina
+                        mioCmd.CommandText = "SELECT idmateriale,categoria,descrizione,norma FROM Materiali WHERE Visibile=1 AND Preferito=1 AND Descrizione like @Cerca AND Categoria=@Categoria ORDER BY " & vOrdina
                         mioCmd.Parameters.AddWithValue("@Cerca", "%" & txtCercaMateriali.Text & "%")
                         espandi = True
                     End If
@@ -336,10 +336,10 @@ Public Class ctrMateriali
                     vSuperTooltip.BodyText += "" & My.Resources._Perm_0_49 & Materiale.DeltaA & Chr(13) & Chr(10)
                     vSuperTooltip.BodyText += "" & My.Resources._Perm_50_100 & Materiale.DeltaU & IIf(Materiale.Produttore <> "", Chr(13) & Chr(10) & My.Resources._Produttore & Materiale.Produttore, "")
                     vSuperTooltip.FooterText = My.Resources.Trascina_il_materiale_nella_gr
-
-                    Call SuperTooltip1.SetSuperTooltip(AdvTree1, vSuperTooltip)
-                    SuperTooltip1.TooltipDuration = 10
                 End If
+
+                Call SuperTooltip1.SetSuperTooltip(AdvTree1, vSuperTooltip)
+                SuperTooltip1.TooltipDuration = 10
             Else 'Fa parte del ROOT
                 SuperTooltip1.HideTooltip()
             End If
