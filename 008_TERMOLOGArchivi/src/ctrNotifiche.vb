@@ -150,6 +150,9 @@ Public Class ctrNotifiche
             LinkLetto.Enabled = Notifiche.NonLette > 0
             LinkElimina.Enabled = True
 
+            lblNoNotifiche.Visible = False
+            PanelNotifiche.Visible = True
+
             tt = String.Format("{0} nuove notifiche disponibili", Notifiche.NonLette)
 
         End If
