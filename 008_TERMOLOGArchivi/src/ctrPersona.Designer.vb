@@ -262,7 +262,7 @@ Partial Class ctrPersona
         Me.txtCAP.ForeColor = System.Drawing.Color.Black
         Me.txtCAP.Location = New System.Drawing.Point(496, 48)
         Me.txtCAP.Margin = New System.Windows.Forms.Padding(4)
-        Me.txtCAP.MaxLength = 3
+        Me.txtCAP.MaxLength = 5
         Me.txtCAP.Name = "txtCAP"
         Me.txtCAP.PreventEnterBeep = True
         Me.txtCAP.Size = New System.Drawing.Size(75, 25)
