@@ -305,7 +305,9 @@ Partial Public Class ctrPompaDiCalore
             Exit Sub
         End If
 
-        If dove.ColCount = 1 Then
+        ' Real hot temperatures fill columns 1 on, and placeholders follow them, so a non-numeric
+        ' header in column 2 means column 1 holds the only hot temperature left.
+        If dove.ColCount = 1 OrElse Not IsNumeric(dove(1, 2).Text) Then
             MsgBox(My.Resources.Non_posso_eliminare_l_unica_te0, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
