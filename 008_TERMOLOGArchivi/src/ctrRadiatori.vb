@@ -328,6 +328,7 @@ Public Class ctrRadiatori
             ' The list is not rebuilt here; the host is expected to handle AggiornaElenco.
             RaiseEvent AggiornaElenco(Me, New EventArgs)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
@@ -344,6 +345,7 @@ Public Class ctrRadiatori
         If frm.ShowDialog <> Windows.Forms.DialogResult.None Then
             RaiseEvent AggiornaElenco(Me, New EventArgs)
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
@@ -359,5 +361,6 @@ Public Class ctrRadiatori
 
         Dim frm As New frmArchivioRadiatori(iD)
         frm.Elimina()
+        RaiseEvent AggiornaElenco(Me, New EventArgs)
     End Sub
 End Class

@@ -473,7 +473,9 @@ Public Class ctrViewRadiatori
         Dim id As Integer = getId()
         If id = 0 Then Exit Sub
         Dim frm As New frmArchivioRadiatori(id)
-        If frm.ShowDialog <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        Dim esito As System.Windows.Forms.DialogResult = frm.ShowDialog
+        frm.Dispose()
+        If esito <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         New_Load()
     End Sub
     Private Sub Elimina()
