@@ -156,6 +156,8 @@ Public Class ctrScheduleSerramento
     Public Sub Reset()
         On Error Resume Next
 
+        pLastSelection = -1
+
         txtSchedule_Nome.Text = ""
         txtSchedule_TauON.Text = ""
         txtSchedule_TauOFF.Text = ""
@@ -377,6 +379,7 @@ Public Class ctrScheduleSerramento
         txtSchedule_UwOFF.Text = istanzaFinestra.Uw.ToString("#,##0.000")
         txtSchedule_UwON.Text = istanzaFinestra.UprimoW.ToString("#,##0.000")
 
+        pLastSelection = -1
         dataStart.Value = pSchedTot(id).Dal
         dataEnd.Value = pSchedTot(id).Al
         txtSchedule_Nome.Text = pSchedTot(id).Name
@@ -557,6 +560,7 @@ Public Class ctrScheduleSerramento
             MsgBox("Seleziona il profilo d'uso da duplicare", MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
+        Schedule_Salva()
         Dim i As Integer = lstSchedule.SelectedItems(0).Tag
         Dim row As clScheduling = pSchedTot(i).Clone()
         ' List items are located by GUID through their Name, so the copy needs its own GUID or
