@@ -515,13 +515,13 @@ Public Class ctrScheduling
     ''' <summary>
     ''' Every other entry with the same GUIDMadre is replaced by a clone of the entry with this
     ''' guid. Each clone gets a fresh GUID but keeps the Dal and Al of the entry it replaces.
-    ''' Replaced siblings therefore get new GUIDs on every call. An empty guidMAdre matches every
-    ''' entry whose GUIDMadre is also empty.
+    ''' Replaced siblings therefore get new GUIDs on every call. An empty guidMAdre matches no
+    ''' entry.
     ''' </summary>
     Private Sub SincronizzaScheduling(guid$, guidMAdre$)
         On Error Resume Next
         For i As Integer = 0 To Scheduling.Count - 1
-            If (Scheduling(i).GUID <> guid AndAlso Scheduling(i).GUIDMadre = guidMAdre) Then
+            If (guidMAdre <> "" AndAlso Scheduling(i).GUID <> guid AndAlso Scheduling(i).GUIDMadre = guidMAdre) Then
                 Dim temp = CType(Scheduling.Find(guid).Clone, DIAGNOSI.clScheduling)
                 temp.GUID = System.Guid.NewGuid.ToString
                 temp.Dal = Scheduling(i).Dal
@@ -988,7 +988,7 @@ Public Class ctrScheduling
 
     Private Sub btnApri_Click(sender As Object, e As EventArgs) Handles btnApri.Click
         On Error Resume Next
-        Dim frm As New frmScehduling_Archivio
+        Using frm As New frmScehduling_Archivio
 
         If (frm.ShowDialog = DialogResult.OK) Then
             Dim schedulings As New DIAGNOSI.clSchedulings
@@ -1021,6 +1021,7 @@ Public Class ctrScheduling
 
             CtrSchedulingAnno1.New_Load()
         End If
+        End Using
 
 
     End Sub
