@@ -202,12 +202,15 @@ Public Class ctrSelettoreStrutture
 
 
         If IdOpaca > 0 Then
-            ' Looks nodes up by name across the whole tree and takes the first match; expands its
-            ' category and direction group before selecting it.
-            AdvTree1.Nodes.Find("M" + IdOpaca.ToString, True)(0).Parent.Parent.Expand()
-            AdvTree1.Nodes.Find("M" + IdOpaca.ToString, True)(0).Parent.Expand()
-            AdvTree1.SelectedNode = AdvTree1.Nodes.Find("O" + IdOpaca.ToString, True)(0)
-            AdvTree1.SelectedNode.EnsureVisible()
+            ' Looks the opaque element up by id across the whole tree and takes the first match;
+            ' expands its category and direction group before selecting it.
+            Dim nodoOpaca As DevComponents.AdvTree.Node = TrovaOpaca(IdOpaca)
+            If nodoOpaca IsNot Nothing Then
+                nodoOpaca.Parent.Parent.Expand()
+                nodoOpaca.Parent.Expand()
+                AdvTree1.SelectedNode = nodoOpaca
+                AdvTree1.SelectedNode.EnsureVisible()
+            End If
         End If
 
         If AdvTree1.SelectedNode IsNot Nothing Then
@@ -481,6 +484,8 @@ Public Class ctrSelettoreStrutture
         If n Is Nothing Then Exit Sub
         ' Category roots are named with a leading "&" and are never added to the selection.
         If n.Name.StartsWith("&") Then Exit Sub
+        ' Direction groups have no "|" in their name and are not added either.
+        If Not n.Name.Contains("|") Then Exit Sub
         Dim guid As String
         Dim hw, l, spessore, u As Double
 
@@ -556,6 +561,17 @@ Public Class ctrSelettoreStrutture
         Aggiorna()
     End Sub
 
+
+    Private Function TrovaOpaca(id As Integer) As DevComponents.AdvTree.Node
+        For Each cat As DevComponents.AdvTree.Node In AdvTree1.Nodes
+            For Each gruppo As DevComponents.AdvTree.Node In cat.Nodes
+                For Each el As DevComponents.AdvTree.Node In gruppo.Nodes
+                    If el.Name.StartsWith("O|" & id.ToString & "|") Then Return el
+                Next
+            Next
+        Next
+        Return Nothing
+    End Function
 
     Private Sub ctrSelettoreStrutture_Resize(sender As Object, e As System.EventArgs) Handles Me.Resize
         RicalcolaColonne()
