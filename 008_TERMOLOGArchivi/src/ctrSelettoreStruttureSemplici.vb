@@ -219,10 +219,12 @@ Public Class ctrSelettoreStruttureSemplici
         'lo aggiorno, affinche sia possibile
         'scegliere il momento da visualizzare
         If IdOpaca > 0 Then
-            AdvTree1.Nodes.Find("M" & IdOpaca.ToString, True)(0).Parent.Parent.Expand()
-            AdvTree1.Nodes.Find("M" & IdOpaca.ToString, True)(0).Parent.Expand()
-            AdvTree1.SelectedNode = AdvTree1.Nodes.Find("O" & IdOpaca.ToString, True)(0)
-            AdvTree1.SelectedNode.EnsureVisible()
+            Dim nodoOpaca As DevComponents.AdvTree.Node = TrovaNodoOpaca("O|" & IdOpaca.ToString & "|")
+            If nodoOpaca IsNot Nothing Then
+                nodoOpaca.Parent.Expand()
+                AdvTree1.SelectedNode = nodoOpaca
+                AdvTree1.SelectedNode.EnsureVisible()
+            End If
         End If
 
         If AdvTree1.SelectedNode IsNot Nothing Then
@@ -241,6 +243,14 @@ Public Class ctrSelettoreStruttureSemplici
         AdvTree1.Cursor = Cursors.Arrow
 
     End Sub
+    Private Function TrovaNodoOpaca(prefisso As String) As DevComponents.AdvTree.Node
+        For Each c As DevComponents.AdvTree.Node In AdvTree1.Nodes
+            For Each f As DevComponents.AdvTree.Node In c.Nodes
+                If f.Name.StartsWith(prefisso) Then Return f
+            Next
+        Next
+        Return Nothing
+    End Function
     Public Sub selezionaPerDrop()
         On Error Resume Next
         If AdvTree1.SelectedNode IsNot Nothing Then
