@@ -183,7 +183,7 @@ Public Class ctrViewRadiatori
         If AdvTree1.SelectedNodes.Count > 0 Then AdvTree1.SelectedNodes(0).EnsureVisible()
 
         'caricaCasaProduzione per la ricerca generale
-        If cercaGenerale <> "" Then
+        If cercaGenerale = "" Then
             txtCercaGenerale.AutoCompleteCustomSource.Clear()
             txtCercaGenerale.AutoCompleteCustomSource = listaAutoCompleto
         End If
@@ -483,7 +483,7 @@ Public Class ctrViewRadiatori
         Dim id As Integer = getId()
         If id = 0 Then Exit Sub
         If MsgBox("Elimino l'elemento seleionato?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
-        clHelperDBSqlCE.Elimina(Nothing, "Caloriferi", id)
+        If clHelperDBSqlCE.Elimina(Nothing, "Caloriferi", id) = 0 Then Exit Sub
         AdvTree1.SelectedNode.Remove()
     End Sub
     Private Sub Preferito()
@@ -495,6 +495,7 @@ Public Class ctrViewRadiatori
         ' Flips the heart in the row to match the toggled state without reloading the list.
         If simboloPreferito = "♥" Then simboloPreferito = "♡" Else simboloPreferito = "♥"
         AdvTree1.SelectedNode.Cells(0).Text = simboloPreferito
+        AdvTree1.SelectedNode.Cells(E_COL.marca).Tag = (simboloPreferito = "♥")
     End Sub
     Private Sub Duplica()
         On Error Resume Next
@@ -642,12 +643,11 @@ Public Class ctrViewRadiatori
     End Sub
     Private Sub txtnMax_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtnMax.KeyPress, txtnMin.KeyPress, txtQmax.KeyPress, txtQmin.KeyPress
         On Error Resume Next
-        ' Both 46 ('.') and 44 (',') are rewritten to Programma.Sep_Dec. Leaving e.Handled False
-        ' lets the replaced character through.
+        ' Both 46 ('.') and 44 (',') are rewritten to Programma.Sep_Dec. The replaced character
+        ' is then validated like any other.
         If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
             If Not e.KeyChar.ToString.Equals(Programma.Sep_Dec) Then
                 e.KeyChar = CChar(Programma.Sep_Dec)
-                Exit Sub
             End If
         End If
         e.Handled = Decimali.txtNumbersWithDecimalOnly(e.KeyChar, sender.Text, Trim(Programma.Sep_Dec))
