@@ -295,7 +295,9 @@ Public Class ctrView_Opaca
         Dim myBmp As Bitmap
         Dim myGraph As Graphics
 
+        Dim oldImg As Image = PictureBox1.Image
         PictureBox1.Image = Nothing
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         ' The old image is cleared first, so an empty structure or an Id of 0 leaves a blank
         ' panel.
         If StrutturaDaDisegnare Is Nothing OrElse StrutturaDaDisegnare.Id = 0 Then
@@ -313,6 +315,7 @@ Public Class ctrView_Opaca
         End If
 
         StrutturaDaDisegnare.DisegnaFEM(myGraph, New Rectangle(0, 0, PictureBox1.Bounds.Width, PictureBox1.Bounds.Height))
+        myGraph.Dispose()
         PictureBox1.Image = myBmp
 
     End Sub
