@@ -53,6 +53,7 @@ Public Class drawGauge
                 ' Redraws the bottom edge over the minor ticks.
                 p0 = New Point(Ox0, Oy0 + H) : p1 = New Point(Ox0 + L, Oy0 + H) : Contesto.DrawLine(PC, p0, p1)
             End If
+            s.Dispose()
         Else
             Dim s As New System.Drawing.StringFormat : s.Alignment = System.Drawing.StringAlignment.Near : s.LineAlignment = System.Drawing.StringAlignment.Center
             If Pa Then
@@ -67,7 +68,9 @@ Public Class drawGauge
                 Next
                 p0 = New Point(Ox0, Oy0 + H) : p1 = New Point(Ox0 + L, Oy0 + H) : Contesto.DrawLine(PC, p0, p1)
             End If
+            s.Dispose()
         End If
+        PC.Dispose() : B.Dispose()
     End Sub
 
     Public Sub DisegnaOrizzontale(Contesto As System.Drawing.Graphics, Ox0 As Single, Oy0 As Single, L As Single, H As Single, Scala As Single, sotto As Boolean)
@@ -112,6 +115,7 @@ Public Class drawGauge
                     vx = vx - Passo
                 Next
             End If
+            s.Dispose()
         Else
             Dim s As New System.Drawing.StringFormat : s.Alignment = System.Drawing.StringAlignment.Near : s.LineAlignment = System.Drawing.StringAlignment.Center
             s.FormatFlags = StringFormatFlags.DirectionVertical
@@ -131,7 +135,9 @@ Public Class drawGauge
                     vx = vx - Passo
                 Next
             End If
+            s.Dispose()
         End If
+        PC.Dispose() : B.Dispose()
     End Sub
 
 End Class
