@@ -4,6 +4,7 @@ Imports TERMOLOG.Strumenti
 Public Class frmAllegato
     Public Property FolderTemp As String
     Public Property Allegato As clAllegato
+    Private mCopiaImmagine As String = ""
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
         On Error Resume Next
@@ -85,14 +86,16 @@ Public Class frmAllegato
 
         Dim filePath As String = Programma.ChiediFileImmagine("", False)
         If (filePath <> "") Then
-            ' Deletes the file currently in Tag before copying the new one, even if it sits
-            ' outside the temporary folder.
-            If (IO.File.Exists(PictureBox1.Tag)) Then IO.File.Delete(PictureBox1.Tag)
+            ' Deletes the file currently in Tag before copying the new one, only if it is a
+            ' copy made earlier by this form.
+            If (mCopiaImmagine <> "") AndAlso (PictureBox1.Tag = mCopiaImmagine) AndAlso (IO.File.Exists(mCopiaImmagine)) Then IO.File.Delete(mCopiaImmagine)
             ' The copy goes to FolderTemp\Allegati under its own file name, e.g. C:\Tmp and
-            ' D:\foto\a.jpg give C:\Tmp\Allegati\a.jpg. The Allegati subfolder is not created
-            ' here.
+            ' D:\foto\a.jpg give C:\Tmp\Allegati\a.jpg; a name already taken there gets a unique
+            ' suffix, a_<id>.jpg. The Allegati subfolder is not created here.
             Dim fo As String = IO.Path.Combine(FolderTemp, "Allegati\" & IO.Path.GetFileName(filePath))
+            If IO.File.Exists(fo) Then fo = IO.Path.Combine(FolderTemp, "Allegati\" & IO.Path.GetFileNameWithoutExtension(filePath) & "_" & Guid.NewGuid().ToString("N") & IO.Path.GetExtension(filePath))
             FileCopy(filePath, fo)
+            mCopiaImmagine = fo
             PictureBox1.Image = Immagini.CaricaImmagine(fo)
             PictureBox1.Tag = fo
         End If
