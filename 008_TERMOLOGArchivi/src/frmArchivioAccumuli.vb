@@ -61,7 +61,7 @@ Public Class frmArchivioAccumuli
 
     End Sub
 
-    Private Sub txtRicerca_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtRicerca.KeyDown
+    Private Sub txtRicerca_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtRicerca.KeyUp
         ' Any error in these steps is skipped and the next step still runs.
         On Error Resume Next
 
