@@ -54,10 +54,11 @@ Public Class frmArchivioRadiatori
     End Sub
 
     Private Sub frm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        ' KeyPreview is on, so this runs before the focused control sees the key. Both "." (46)
+        ' KeyPreview is on, so this runs before the focused control sees the key. Except in the
+        ' brand, certificate and thread fields, both "." (46)
         ' and "," (44) become the culture separator, so on an Italian system typing 2.5 yields
         ' "2,5", which IsNumeric and CSng accept.
-        If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
+        If (Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44) AndAlso Not (Me.ActiveControl Is Me.txtMarca OrElse Me.ActiveControl Is Me.txtNCertificato OrElse Me.ActiveControl Is Me.txtFilettatura) Then
             If e.KeyChar.ToString.Equals(p_SepDec) = False Then
                 e.KeyChar = CChar(p_SepDec)
             End If
@@ -197,6 +198,7 @@ Public Class frmArchivioRadiatori
         Me.txtFilettatura.Text = ""
         Me.txtCosto.Text = ""
         Me.PictureBox2.Image = Nothing
+        Me.PictureBox2.Text = ""
         Me.txtPeso.Text = Format(0, "#,##0.00")
         Me.txtGn.Text = Format(0, "#,##0.00")
         Me.chkPezzoUnico.Checked = False
@@ -273,7 +275,8 @@ Public Class frmArchivioRadiatori
         istanzaRad.Preferito = Me.chkPreferito.Checked
         istanzaRad.Immagine = Me.PictureBox2.Text
         istanzaRad.PezzoUnico = Me.chkPezzoUnico.Checked
-        istanzaRad.writeOnDB(Nothing, False)
+        ' writeOnDB gives 0 when nothing was written; the window then stays open.
+        If istanzaRad.writeOnDB(Nothing, False) = 0 Then Exit Function
         ' p_Id takes the id of the stored record and the title switches to edit mode.
         p_Id = istanzaRad.idDB
         Me.Text = My.Resources.ARCHIVIO_RADIATORI_Modifica_el
@@ -315,9 +318,11 @@ Public Class frmArchivioRadiatori
         istanzaRad.Preferito = Me.chkPreferito.Checked
         istanzaRad.Immagine = Me.PictureBox2.Text
         istanzaRad.PezzoUnico = Me.chkPezzoUnico.Checked
-        istanzaRad.writeOnDB(Nothing, False)
+        istanzaRad.idDB = istanzaRad.writeOnDB(Nothing, False)
         ' From here the form refers to the copy, so a later save or delete acts on the duplicate.
         p_Id = istanzaRad.idDB
+        Me.cmbMod.Text = newModello
+        Me.cmbTipo.Text = newModello
     End Sub
 
     Public Sub Preferito()
@@ -530,8 +535,13 @@ Public Class frmArchivioRadiatori
         ' window until that program closes, so the preview reloads the edited file. If the shell
         ' hands the file to an already running program, Start returns Nothing, the error is
         ' skipped, and the preview reloads at once.
-        Dim p1 = Process.Start(Me.PictureBox2.Text)
+        Dim percorso As String = Me.PictureBox2.Text
+        If percorso.Contains("\") = False Then
+            percorso = System.IO.Path.Combine(Strumenti.Programma.Folder_ImmaginiPonti(), percorso)
+        End If
+        Dim p1 = Process.Start(percorso)
         p1.WaitForExit()
+        If p1 IsNot Nothing Then p1.Dispose()
         Immagine_Anteprima(Me.PictureBox2.Text)
     End Sub
 End Class

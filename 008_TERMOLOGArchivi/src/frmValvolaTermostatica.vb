@@ -36,9 +36,9 @@ Public Class frmValvolaTermostatica
     End Sub
 
     Private Sub frm_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles Me.KeyPress
-        ' 46 is '.' and 44 is ','. With KeyPreview on, the form sees the key first and either key
-        ' types the program's decimal separator.
-        If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
+        ' 46 is '.' and 44 is ','. With KeyPreview on, the form sees the key first and, except in
+        ' the text fields, either key types the program's decimal separator.
+        If (Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44) AndAlso Not (Me.ActiveControl Is Me.txtMArca OrElse Me.ActiveControl Is Me.txtModello OrElse Me.ActiveControl Is Me.txtTipo OrElse Me.ActiveControl Is Me.txtCodice OrElse Me.ActiveControl Is Me.txtDescrizione OrElse Me.ActiveControl Is Me.txtCapitolato) Then
             If Not e.KeyChar.ToString.Equals(Programma.Sep_Dec) Then
                 e.KeyChar = CChar(Programma.Sep_Dec)
             End If

@@ -57,9 +57,10 @@ Public Class frmArchivioRadiatori
         'se viene premuto il punto o la virgola verifico che il separatore decimale 
         'sia impostato esattamente come premuto (il . invece della , accade quando il 
         'tastierino numerico genera il punto invece che la virgola
-        If Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44 Then
-            ' KeyPreview is True, so this runs before every control on the form, text fields
-            ' included: in any of them a typed period or comma becomes the culture's separator.
+        If (Asc(e.KeyChar) = 46 Or Asc(e.KeyChar) = 44) AndAlso Not (Me.ActiveControl Is Me.txtMarca OrElse Me.ActiveControl Is Me.txtNCertificato OrElse Me.ActiveControl Is Me.txtFilettatura) Then
+            ' KeyPreview is True, so this runs before every control on the form: outside the
+            ' brand, certificate and thread fields a typed period or comma becomes the culture's
+            ' separator.
             If Not e.KeyChar.ToString.Equals(p_SepDec) Then
                 e.KeyChar = p_SepDec
             End If
@@ -249,8 +250,8 @@ Public Class frmArchivioRadiatori
     ''' <remarks></remarks>
     Private Function Registra() As Boolean
         ' Under On Error Resume Next a failing line is skipped and execution goes on, so once
-        ' controlliCampi passes, the function reaches Return True even if a later assignment or
-        ' writeOnDB raises.
+        ' controlliCampi passes, the function reaches Return True even if a later assignment
+        ' raises. A write that stores nothing returns False.
         On Error Resume Next
         'controlli sui campi
         If Not controlliCampi() Then Return False
@@ -280,7 +281,7 @@ Public Class frmArchivioRadiatori
         istanzaRad.Preferito = Checkprf.Checked
         istanzaRad.Immagine = CtrImage1.NomeImmagine
         istanzaRad.PezzoUnico = chkPezzoUnico.Checked
-        istanzaRad.writeOnDB(Nothing, False)
+        If istanzaRad.writeOnDB(Nothing, False) = 0 Then Return False
         ' From here on the form holds the stored id, so a second save goes to this same record.
         p_Id = istanzaRad.idDB
 
@@ -329,10 +330,11 @@ Public Class frmArchivioRadiatori
         istanzaRad.Preferito = Checkprf.Checked
         istanzaRad.Immagine = CtrImage1.NomeImmagine
         istanzaRad.PezzoUnico = chkPezzoUnico.Checked
-        istanzaRad.writeOnDB(Nothing, False)
-        ' p_Id now points at the copy, while the fields on screen, cmbMod included, keep the
-        ' source's values.
+        istanzaRad.idDB = istanzaRad.writeOnDB(Nothing, False)
+        ' p_Id now points at the copy, and the model and type on screen show its new name.
         p_Id = istanzaRad.idDB
+        cmbMod.Text = sNew
+        cmbTipo.Text = sNew
     End Sub
 
 
