@@ -249,10 +249,6 @@ Public Class frmArchivioTestiNew
         Dim el As gestoreTestiSqlCe.elementoFrase = e.Node.Tag
         mostraVoce(el)
         ultimoNodo = e.Node
-        Dim s As String = My.Computer.Clipboard.GetText()
-        s = s + vbNewLine
-        s = s + e.Node.Text
-        My.Computer.Clipboard.SetText(s)
     End Sub
 
     Private Sub Modifica()
@@ -262,7 +258,9 @@ Public Class frmArchivioTestiNew
         Dim l As gestoreTestiSqlCe.elementoFrase = ultimoNodo.Tag
         l.testo = txtTesto.Text
         l.codice = txtCodice.Text
+        Err.Clear()
         aggiornaElemento(l)
+        If Err.Number <> 0 Then Exit Sub
         Modificato = False
         CaricaTesti(txtRicerca.Text <> "")
         Mostra(l.ID, btnFiltraPreferiti.Checked, categoria)
@@ -568,8 +566,12 @@ Public Class frmArchivioTestiNew
 
 
     Private Sub aggiornaElemento(elemento As gestoreTestiSqlCe.elementoFrase)
-        On Error Resume Next
-        gestoreArchivio.modificaFrase(elemento)
+        Try
+            gestoreArchivio.modificaFrase(elemento)
+        Catch ex As Exception
+            MsgBox("Impossibile salvare la frase: " & ex.Message, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
