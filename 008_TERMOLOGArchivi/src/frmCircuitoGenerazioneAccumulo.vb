@@ -98,7 +98,13 @@ Public Class frmCircuitoGenerazioneAccumulo
     ' This relies on CaricaCombo having filled cmbTipoGS in the order of E_TIPO_CIRCUITO_GS.
     cmbTipoGS.SelectedIndex = gen_XML.TipoCircuito_GS_2013
     ' The pipe buttons work on collTubi until Registra saves it.
-    collTubi = gen_XML.Tubazioni_GS_2013
+    collTubi = New clCollezioneTubazioni
+    For i As Integer = 0 To gen_XML.Tubazioni_GS_2013.Count - 1
+      collTubi.Add(CType(gen_XML.Tubazioni_GS_2013(i).Clone, clTubazione))
+      ' Clone makes a new pipe with a new GUID and a "Copia di" name; these copies keep both.
+      collTubi(i).GUID = gen_XML.Tubazioni_GS_2013(i).GUID
+      collTubi(i).Descrizione = gen_XML.Tubazioni_GS_2013(i).Descrizione
+    Next
 
     Mostra_Tubazioni()
 
@@ -274,6 +280,12 @@ Public Class frmCircuitoGenerazioneAccumulo
       Exit Sub
     End If
 
+    If Not IsNumeric(txtFiGS.Text) Then
+      MsgBox("Valore numerico non valido.", MsgBoxStyle.Information, My.Resources.Attenzione)
+      txtFiGS.Focus()
+      Exit Sub
+    End If
+
     ' Registra runs only after the checks above pass.
     Registra()
 
@@ -355,6 +367,7 @@ Public Class frmCircuitoGenerazioneAccumulo
       collTubi.Add(tmpTubo)
       Mostra_Tubazioni()
     End If
+    frm.Dispose()
     tmpTubo = Nothing
   End Sub
 
@@ -402,6 +415,7 @@ Public Class frmCircuitoGenerazioneAccumulo
       collTubi.Add(tmpTubo)
       Mostra_Tubazioni()
     End If
+    frm.Dispose()
 
     tmpTubo = Nothing
     itemTubo = Nothing
@@ -421,6 +435,7 @@ Public Class frmCircuitoGenerazioneAccumulo
       itemTubo = frm.IlTubo
       Mostra_Tubazioni()
     End If
+    frm.Dispose()
     itemTubo = Nothing
   End Sub
 
