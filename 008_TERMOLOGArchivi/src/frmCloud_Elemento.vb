@@ -116,7 +116,7 @@ Public Class frmCloud_Elemento
             End If
         Next
 
-        TimeStamp = cTND
+        TimeStamp = tNd
     End Function
 
     Private Sub frmCloud_Elemento_Shown(sender As Object, e As EventArgs) Handles Me.Shown
