@@ -79,6 +79,7 @@ Public Class frmCloud_Gruppo
         End If
         If Partecipanti.Count = 0 Then
             MsgBox("I partecipanti sono obbligatori", MsgBoxStyle.Information, My.Resources.Attenzione)
+            Exit Sub
         End If
         Dim giaPartecipante As Boolean
         For i = 0 To Partecipanti.Count - 1
