@@ -137,7 +137,10 @@ Public Class frmCloud_Utente
 
         Dim Province As DataTable = Archivi.ArchivioGenerale.DAComune.GetProvinceOrder(Strumenti.Programma.Nome_db, "Sigla")
 
-        If Province Is Nothing Then Exit Sub
+        If Province Is Nothing Then
+            cmbProv.EndUpdate()
+            Exit Sub
+        End If
 
         cmbProv.DropDownStyle = ComboBoxStyle.DropDownList
         cmbProv.DataSource = Province
@@ -170,14 +173,18 @@ Public Class frmCloud_Utente
         ' A profile that is missing or not valid closes the dialog as Cancel.
         If Utente Is Nothing OrElse Not Utente.Valido Then
 
-            MsgBox(My.Resources.Per_utilizzare_il_servizio_dev, MsgBoxStyle.Information, My.Resources.Attenzione)
-
-            DialogResult = Windows.Forms.DialogResult.Cancel
-
-            Me.Close()
+            Me.Invoke(New MethodInvoker(AddressOf ChiudiSenzaUtente))
 
         End If
 
+    End Sub
+
+    Private Sub ChiudiSenzaUtente()
+        MsgBox(My.Resources.Per_utilizzare_il_servizio_dev, MsgBoxStyle.Information, My.Resources.Attenzione)
+
+        DialogResult = Windows.Forms.DialogResult.Cancel
+
+        Me.Close()
     End Sub
 
     Private Function Controlla() As Boolean
@@ -202,7 +209,7 @@ Public Class frmCloud_Utente
             Return False
         End If
 
-        If cmbProv.SelectedIndex > 0 Then
+        If cmbProv.SelectedIndex >= 0 Then
 
         Else
             MsgBox(My.Resources.E_necessario_inserire_la_provi, MsgBoxStyle.Information, My.Resources.Attenzione)
