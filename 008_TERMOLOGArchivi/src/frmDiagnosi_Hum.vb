@@ -73,10 +73,14 @@ Public Class frmDiagnosi_Hum
     End Sub
     Private Function Registra() As Boolean
         ' If CDbl fails, for example on empty text, Gint keeps its previous value and the result
-        ' is still True.
+        ' is False.
         On Error Resume Next
 
         Gint = CDbl(txtHum.Text)
+        If Err.Number <> 0 Then
+            Registra = False
+            Exit Function
+        End If
 
         Registra = True
     End Function
