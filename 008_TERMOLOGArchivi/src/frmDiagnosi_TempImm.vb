@@ -74,8 +74,9 @@ Public Class frmDiagnosi_TempImm
     Private Function Registra() As Boolean
         On Error Resume Next
         ' The text converts to Double with the current culture. If it fails, Gint keeps its old
-        ' value and OK still closes the dialog.
+        ' value and the dialog stays open.
         Gint = txtTImm.Text
+        If Err.Number <> 0 Then Return False
         Return True
     End Function
 
