@@ -10,6 +10,7 @@ Public Class frmDiagnosi_n
     ''' Set when OK is pressed. It stays 0 if the dialog is cancelled.
     ''' </summary>
     Private pnAir As Double
+    Private pbAltezzeMancanti As Boolean
     Property Windows As clWindows
     '''Ricambio d'aria (n)
     ReadOnly Property nAir As Double
@@ -98,7 +99,9 @@ Public Class frmDiagnosi_n
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
         ' Calcola must run before Registra so the clamped grid values are the ones saved.
+        pbAltezzeMancanti = False
         Me.pnAir = Me.Calcola
+        If pbAltezzeMancanti Then Exit Sub
         Me.Registra()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
@@ -358,6 +361,7 @@ Public Class frmDiagnosi_n
             If Math.Abs(RicambioAria) < 0.01 Then
                 MsgBox(My.Resources.Attenzione_non_hai_indicato_l_, MsgBoxStyle.Information, My.Resources.Attenzione)
                 Me.Cursor = Cursors.Arrow
+                pbAltezzeMancanti = True
                 Return 0
             End If
 
