@@ -78,6 +78,7 @@ Public Class frmFabbisogniAusiliariElettriciGeneratore
         ' Chiamata richiesta da Progettazione Windows Form.
         InitializeComponent()
         CaricaCombo()
+        AddHandler cmbFluido.SelectedIndexChanged, AddressOf RadioAcquaAria_CheckedChanged
         ' Aggiungere le eventuali istruzioni di inizializzazione dopo la chiamata InitializeComponent().
 
 
