@@ -138,7 +138,7 @@ Public Class frmImportaDBDaCENED2
     ''' </summary>
     Private Sub Importa()
 
-        On Error Resume Next
+        On Error GoTo ErroreImportazione
 
         Dim prefisso As String
 
@@ -146,9 +146,10 @@ Public Class frmImportaDBDaCENED2
         Dim confYesNo As Boolean
         Dim conn As Global.System.Data.SqlServerCe.SqlCeConnection
         Dim app_String As String
+        Dim fstatus As TERMOLOG.Strumenti.frmStatus
 
         Do
-            Dim fstatus As New TERMOLOG.Strumenti.frmStatus
+            fstatus = New TERMOLOG.Strumenti.frmStatus
             ' The maximum equals the number of checked items, and each of them advances the bar
             ' once below, so the bar ends full.
             fstatus.ProgressBar1.Maximum = QualcosaCeccato()
@@ -490,6 +491,16 @@ Public Class frmImportaDBDaCENED2
         Else
             MsgBox(My.Resources.Importazione_effettuata, MsgBoxStyle.Information, My.Resources.Attenzione)
         End If
+
+        Exit Sub
+
+ErroreImportazione:
+        Dim descrizioneErrore As String = Err.Description
+        On Error Resume Next
+        If conn IsNot Nothing Then clHelperDBSqlCE.ChiudiDB(conn)
+        conn = Nothing
+        If fstatus IsNot Nothing Then fstatus.Dispose()
+        MsgBox(descrizioneErrore, MsgBoxStyle.Critical, My.Resources.Attenzione)
 
     End Sub
 
