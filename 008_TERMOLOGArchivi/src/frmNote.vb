@@ -184,6 +184,7 @@ Public Class frmNote
       pRevisioni.Remove(pRevisione)
       lstRevisioni.SelectedItems(0).Remove()
       pRevisione = Nothing
+      Mostra()
       Me.Text = "Note"
     End If
     txtTextNote.Text = ""
