@@ -6,7 +6,9 @@ Public Class frmPompaDiCalore_NuovaT
     Public Property Temp() As Double
         Get
             ' Text converts to Double using the current culture's separator.
-            Return txtTemp.Text
+            Dim t As Double
+            Double.TryParse(txtTemp.Text, t)
+            Return t
         End Get
         Set(ByVal value As Double)
             txtTemp.Text = value
