@@ -131,6 +131,7 @@ Public Class frmPromemoriaEventi
       ResizeLabel(lblOra, g)
       ResizeLabel(lblWebinar, g)
       ResizeLabel(lblSeminari, g)
+      ResizeLabel(lblTiAspettiamo, g)
       ResizeLabel(lblCitta, g)
       ResizeLabel(lblTitolo, g)
       ResizeLabel(lblDescrizione, g)
@@ -151,7 +152,8 @@ Public Class frmPromemoriaEventi
   Private Function Iscriviti() As Boolean
     On Error Resume Next
     Dim sErr As String = String.Empty
-    If Utente.RegistraIscrizione(Me.Notifica.ID, sErr) Then
+    Dim iscritto As Boolean = Utente.RegistraIscrizione(Me.Notifica.ID, sErr)
+    If iscritto Then
       Using frm As New frmConfermaIscrizione(Me.Notifica, Me.Utente)
         frm.ShowDialog(Me)
       End Using
