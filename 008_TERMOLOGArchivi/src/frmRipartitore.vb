@@ -65,7 +65,12 @@ Public Class frmRipartitore
             Exit Sub
         End If
 
-        Me.Registra()
+        Try
+            If Not Me.Registra() Then Exit Sub
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Exit Sub
+        End Try
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -146,8 +151,8 @@ Public Class frmRipartitore
 
     End Sub
 
-    Sub Registra()
-        On Error Resume Next
+    Function Registra() As Boolean
+        On Error GoTo 0
 
         Dim clr As New Elementi.clRipartitore
 
@@ -165,13 +170,13 @@ Public Class frmRipartitore
             .Descrizione = Me.txtDescrizione.Text
             .Capitolato = Me.txtCapitolato.Text
 
-            ' Empty or non-numeric text makes CInt fail; under Resume Next that assignment is
-            ' skipped and the property keeps its previous value.
-            .L = CInt(Me.txtL.Text)
-            .H = CInt(Me.txtH.Text)
-            .P = CInt(Me.txtP.Text)
-            .Tmin = CInt(Me.txtTmin.Text)
-            .Tmax = CInt(Me.txtTMax.Text)
+            ' Empty text leaves the property as it is; other text that CInt cannot convert
+            ' raises an error that reaches the caller, and the record is not written.
+            If Me.txtL.Text <> "" Then .L = CInt(Me.txtL.Text)
+            If Me.txtH.Text <> "" Then .H = CInt(Me.txtH.Text)
+            If Me.txtP.Text <> "" Then .P = CInt(Me.txtP.Text)
+            If Me.txtTmin.Text <> "" Then .Tmin = CInt(Me.txtTmin.Text)
+            If Me.txtTMax.Text <> "" Then .Tmax = CInt(Me.txtTMax.Text)
 
             .Autore = Strumenti.Abilitazione.CodiceClienteStrong
             .DataModifica = Now
@@ -180,9 +185,9 @@ Public Class frmRipartitore
             .SondaEsterna = Me.chkSondaEsterna.Checked
             .LetturaDati = Me.cmbLetturaDati.Text
             ' RIPARTITORI RADIANTI
-            .PMaxRad = Me.txtPMaxRad.Text
-            .DtCommutazione = Me.txtDt.Text
-            .DurataBatterie = Me.txtDurata.Text
+            If Me.txtPMaxRad.Text <> "" Then .PMaxRad = Me.txtPMaxRad.Text
+            If Me.txtDt.Text <> "" Then .DtCommutazione = Me.txtDt.Text
+            If Me.txtDurata.Text <> "" Then .DurataBatterie = Me.txtDurata.Text
 
             .Programma = Strumenti.Programma.NomeProgrammaEnh("")
 
@@ -190,8 +195,9 @@ Public Class frmRipartitore
             .Percorso = ""
         End With
 
-        clr.writeOnDB(Nothing, False)
-    End Sub
+        ' writeOnDB gives 0 when nothing was written; the window then stays open.
+        Return clr.writeOnDB(Nothing, False) <> 0
+    End Function
 
     Sub Duplica()
         On Error Resume Next
