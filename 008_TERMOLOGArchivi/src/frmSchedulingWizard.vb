@@ -582,7 +582,7 @@ Public Class frmSchedulingWizard
     Dim stringaTotale As System.Text.StringBuilder = New System.Text.StringBuilder
     Dim nomeModello As String = ""
 
-    Dim modello As FrmSalvaModelloSchedule = New FrmSalvaModelloSchedule
+    Using modello As FrmSalvaModelloSchedule = New FrmSalvaModelloSchedule
     If modello.ShowDialog() = DialogResult.OK Then
       ' "|" and "&" are the field and section separators in the template file, so they are removed
       ' from the name to keep the record parseable.
@@ -592,6 +592,7 @@ Public Class frmSchedulingWizard
     Else
       Exit Sub
     End If
+    End Using
     ' Sections are written in the order 1A, 1B, 2A, 2B, and caricaModello reads four-section
     ' records in that same order. Only the first section carries the name.
     stringaTotale.Append(Me.CtrScheduleNuovo1A.generaStringaModello(nomeModello))
@@ -637,7 +638,7 @@ Public Class frmSchedulingWizard
               If elementiNome(0) = modello.nomeModelloSelezionato Then
                 If elementiNome.Length > 13 Then
                   If elementiNome(13) = True Then
-                    CtrScheduleNuovo1B.applicaStringaModello(datiSchedule(1)) ' dati annuale!
+                    CtrScheduleNuovo1B.applicaStringaModello(datiSchedule(0)) ' dati annuale!
                   Else
                     CtrScheduleNuovo1A.applicaStringaModello(datiSchedule(0)) ' dati winter!
                   End If
@@ -673,6 +674,7 @@ Public Class frmSchedulingWizard
         End If
       End If
     End If
+    modello.Dispose()
   End Sub
 
 End Class
