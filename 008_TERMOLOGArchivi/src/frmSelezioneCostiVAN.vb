@@ -64,7 +64,11 @@ Public Class frmSelezioneCostiVAN
 
         '   popolo la listview
         Dim costi As New CostiVAN()
+        Err.Clear()
         costi.RetrieveFromDb()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+        End If
         If costi.Count > 0 Then
             Dim item As ListViewItem
             For Each c In costi
@@ -102,7 +106,13 @@ Public Class frmSelezioneCostiVAN
         For Each it As ListViewItem In listCosti.CheckedItems
             costo = New CostoVAN()
             ' Values come from the database by id, not from the list texts.
+            Err.Clear()
             costo.RetrieveFromDb(CInt(it.Name))
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+                lst.Clear()
+                Exit Sub
+            End If
             lst.Add(costo)
         Next it
     End Sub
@@ -120,6 +130,7 @@ Public Class frmSelezioneCostiVAN
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
         RegistraCosti()
+        If lst.Count <> listCosti.CheckedItems.Count Then Exit Sub
 
         ' With nothing checked, the dialog stays open.
         If lst.Count = 0 Then
