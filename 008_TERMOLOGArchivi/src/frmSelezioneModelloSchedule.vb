@@ -12,9 +12,9 @@ Public Class frmSelezioneModelloSchedule
     End Sub
 
     Private Sub cancellaModello()
-        ' Any failing statement is skipped and the next one runs, so errors never reach the click
-        ' handler.
-        On Error Resume Next
+        ' A failing statement jumps to the handler at the end, which puts back the content read
+        ' and tells the user, so errors never reach the click handler.
+        On Error GoTo ErroreCancellazione
         Dim nome As String = cmbModelli.Text
         Dim nomefile As String = System.IO.Path.Combine(Programma.Folder_INI, "modelli_scheduling.xml")
         Dim contenuto As String = ""
@@ -51,7 +51,22 @@ Public Class frmSelezioneModelloSchedule
         System.IO.File.WriteAllText(nomefile, scrittura.ToString)
 
         MostraModelli()
+        Exit Sub
 
+ErroreCancellazione:
+        If contenuto <> "" Then
+            ripristinaModelli(nomefile, contenuto)
+        End If
+        MsgBox("Impossibile aggiornare i modelli: " & Err.Description, MsgBoxStyle.Exclamation)
+        MostraModelli()
+
+    End Sub
+
+    Private Sub ripristinaModelli(nomefile As String, contenuto As String)
+        Try
+            System.IO.File.WriteAllText(nomefile, contenuto)
+        Catch
+        End Try
     End Sub
 
     Private Sub MostraModelli()
