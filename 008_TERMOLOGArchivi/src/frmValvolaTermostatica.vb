@@ -186,6 +186,7 @@ Public Class frmValvolaTermostatica
             ' Setting the text raises TextChanged, which redraws the chart.
             txtKv.Text = frm.TextBox1.Text
         End If
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -309,7 +310,7 @@ Public Class frmValvolaTermostatica
     End Sub
 
     Public Function Registra() As Boolean
-        On Error Resume Next
+        On Error GoTo ErroreRegistra
         If Not controlliCampi() Then Return False
 
         If Me.Detentore Then
@@ -360,7 +361,7 @@ Public Class frmValvolaTermostatica
 
                 .Regolazioni = sb.ToString
             End With
-            rubrica.writeOnDB(Nothing, False)
+            If rubrica.writeOnDB(Nothing, False) = 0 Then Return False
         Else
             Dim rubrica As New clValvolaTermostatica
             If ID > 0 Then rubrica.readFromDB(ID, Nothing)
@@ -403,10 +404,13 @@ Public Class frmValvolaTermostatica
 
                 .Regolazioni = sb.ToString
             End With
-            rubrica.writeOnDB(Nothing, False)
+            If rubrica.writeOnDB(Nothing, False) = 0 Then Return False
         End If
         Modificato = False
         Return True
+ErroreRegistra:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+        Return False
     End Function
 
     ''' <summary>
@@ -425,9 +429,10 @@ Public Class frmValvolaTermostatica
 
         ' The copy gets ID 0 and a new GUID so the write creates a separate record instead of
         ' overwriting the source.
-        Dim x As New clValvolaTermostatica
+        Dim x As Object = New clValvolaTermostatica
+        If Me.Detentore Then x = New clValvoleDetentori
         x.readFromDB(ID, Nothing) 'carica
-        x.ID = 0
+        If Me.Detentore Then x.idDB = 0 Else x.ID = 0
         x.Modello = s
         x.GUID = Guid.NewGuid.ToString
         x.Autore = Abilitazione.CodiceClienteStrong()
