@@ -293,7 +293,7 @@ Public Class frm_Combustibili
     End Sub
 
     ''' <summary>
-    ''' The duplicate-name check runs only when editing. When the name belongs to this same record,
+    ''' The duplicate-name check runs for new and edited records. When the name belongs to this same record,
     ''' the instance read by name is reused, so properties the form does not set keep their stored
     ''' values.
     ''' </summary>
@@ -308,6 +308,16 @@ Public Class frm_Combustibili
             Dim istanzaCombustibile As New clCombustibile
 
             If IDCombustibile = 0 Then
+                Dim combustibileEsistente As New clCombustibile
+                combustibileEsistente.readFromDB(txtNome.Text, Nothing)
+                If combustibileEsistente.Id > 0 Then
+                    MsgBox(My.Resources.Il_combustibile_con_il_nome_in, vbInformation, "TERMOLOG")
+                    txtNome.Focus()
+                    combustibileEsistente = Nothing
+                    istanzaCombustibile = Nothing
+                    Return False
+                End If
+                combustibileEsistente = Nothing
             Else
                 istanzaCombustibile.readFromDB(txtNome.Text, Nothing)
                 If istanzaCombustibile.Id > 0 Then
