@@ -141,7 +141,9 @@ Partial Public Class frm_Materiale
             End If
             ' Once the user confirms, deletion is reached only after the protection and in-use
             ' checks have both passed.
+            Err.Clear()
             Call clCollezioneMateriali.Elimina(pathDBSuCuiLavorare, Me.IDMateriale, Nothing)
+            If Err.Number <> 0 Then Return False
             Call pulisciform()
             Return True
         End If
