@@ -516,6 +516,7 @@ Partial Public Class frm_Materiale
                 Case MateriaFillType.Empty
                     Dim sBackFill As New SolidBrush(col)
                     g.FillRectangle(sBackFill, r)
+                    sBackFill.Dispose()
                 ' Beam draws no fill; only the black outline on the white background remains.
                 Case MateriaFillType.Beam
 
@@ -523,38 +524,47 @@ Partial Public Class frm_Materiale
                     'HatchBrush(Style, ForeColor, BackColor)
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.Horizontal, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.DiagonalBrick
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.Vertical, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.ForwardDiagonal
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.WideDownwardDiagonal, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.BackwardDiagonal
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.WideUpwardDiagonal, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.Rhomb
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.SmallGrid, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.Graph
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.Cross, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.PConc
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.Percent30, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.VConc
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.Horizontal, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
                 Case MateriaFillType.CanIntr
                     Dim HB As New HatchBrush(System.Drawing.Drawing2D.HatchStyle.Weave, colore, col)
                     g.FillRectangle(HB, r)
+                    HB.Dispose()
 
             End Select
         End If
@@ -563,7 +573,9 @@ Partial Public Class frm_Materiale
         ' Outlines the front face for every fill type, including the symbols drawn by Filler.
         g.DrawRectangle(Pens.Black, r)
 
+        Dim oldImg As Image = t.Image
         t.Image = b
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
         g.Dispose()
     End Sub
