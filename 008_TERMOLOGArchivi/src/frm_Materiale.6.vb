@@ -239,6 +239,7 @@ Partial Class frm_Materiale
             txtMuA.Text = Format(value1, "0.00")
             ' Tag holds the unrounded derived value. The text box shows it rounded.
             txtMuA.Tag = value1
+            value1 = 500000
             value1 = 200 / CSng(txtDeltaU.Text)
             If Double.IsInfinity(value1) Then
                 value1 = 500000
