@@ -58,6 +58,7 @@ Partial Public Class frm_Materiale
         txtMuU.ReadOnly = Not [bool]
         ComboBox1.Enabled = [bool]
         txtLambda.ReadOnly = Not [bool]
+        txtRig.ReadOnly = Not [bool]
         txtLambdaM.ReadOnly = Not [bool]
         TXTmu.ReadOnly = Not [bool]
         txtM.ReadOnly = Not [bool]
@@ -241,9 +242,9 @@ Partial Public Class frm_Materiale
             ilmateriale.Riciclato = chkRiciclato.Checked
             ' When the box is unticked, the index is forced to 0 whatever the text holds. For
             ' example, unticked with "35" stores 0.
-            ilmateriale.IndiceRiciclo = IIf(ilmateriale.Riciclato, CDbl(txtRiciclo.Text), 0)
+            ilmateriale.IndiceRiciclo = If(ilmateriale.Riciclato, CDbl(txtRiciclo.Text), 0)
             ilmateriale.Riciclabile = chkRiciclabile.Checked
-            ilmateriale.IndiceRiciclabilità = IIf(ilmateriale.Riciclabile, CDbl(txtRiciclabilità.Text), 0)
+            ilmateriale.IndiceRiciclabilità = If(ilmateriale.Riciclabile, CDbl(txtRiciclabilità.Text), 0)
 
             If labelFileEPD.Tag = "OK" Then
                 ilmateriale.fileEPD = labelFileEPD.Text
