@@ -133,11 +133,11 @@ Partial Public Class frm_Tubo
         chkEscludiRecupero_2013.Checked = tubo.boolEscludiRecupero_2013
 
         chkUiUeImposte.Checked = tubo.boolUiUeImposte_2013
-        ' txtUiImposta is tied to Ue_Imposta_2013 and txtUeImposta to Ui_Imposta_2013.
+        ' txtUiImposta is tied to Ui_Imposta_2013 and txtUeImposta to Ue_Imposta_2013.
         ' SalvaTubo uses the same pairing, so changing only one side would swap the stored
         ' values.
-        txtUiImposta.Text = Format(tubo.Ue_Imposta_2013, "#,##0.000")
-        txtUeImposta.Text = Format(tubo.Ui_Imposta_2013, "#,##0.000")
+        txtUiImposta.Text = Format(tubo.Ui_Imposta_2013, "#,##0.000")
+        txtUeImposta.Text = Format(tubo.Ue_Imposta_2013, "#,##0.000")
 
         chkStaffaggiLinea.Checked = tubo.chkStaffaggiLinea
         chkPompaCircolazione.Checked = tubo.chkPompaCircolazione
@@ -145,21 +145,21 @@ Partial Public Class frm_Tubo
         chkFlangiaBocchettone.Checked = tubo.chkFlangiaBocchettone
         cmbNStratiIsolanti.Text = tubo.NStratiIsolanti
         txtLambdaG.Text = Format(tubo.Lambda_G, "#,##0.000")
-        ' Diameters are shown with no decimals, and saving reads the text back. For example,
-        ' 21.3 is displayed as 21 and saved as 21.
-        txtd.Text = Format(tubo.Diametro_est, "0")
+        ' Diameters are shown with all their decimals, and saving reads the text back. For
+        ' example, 21.3 is displayed and saved as 21.3.
+        txtd.Text = CStr(tubo.Diametro_est)
         txtLambda1.Text = Format(tubo.Lambda(1), "#,##0.000")
-        txtD1.Text = Format(tubo.Diametro(1), "0")
+        txtD1.Text = CStr(tubo.Diametro(1))
         txtLambda2.Text = Format(tubo.Lambda(2), "#,##0.000")
-        txtD2.Text = Format(tubo.Diametro(2), "0")
+        txtD2.Text = CStr(tubo.Diametro(2))
         txtLambda3.Text = Format(tubo.Lambda(3), "#,##0.000")
-        txtD3.Text = Format(tubo.Diametro(3), "0")
+        txtD3.Text = CStr(tubo.Diametro(3))
         txtLambda4.Text = Format(tubo.Lambda(4), "#,##0.000")
-        txtD4.Text = Format(tubo.Diametro(4), "0")
+        txtD4.Text = CStr(tubo.Diametro(4))
         txtLambda5.Text = Format(tubo.Lambda(5), "#,##0.000")
-        txtD5.Text = Format(tubo.Diametro(5), "0")
+        txtD5.Text = CStr(tubo.Diametro(5))
         txtLambda6.Text = Format(tubo.Lambda(6), "#,##0.000")
-        txtD6.Text = Format(tubo.Diametro(6), "0")
+        txtD6.Text = CStr(tubo.Diametro(6))
         lblAlfa.Text = Format(tubo.Alfa, "#,##0.00")
 
         txtz.Text = Format(tubo.Z, "#,##0.00")
@@ -220,8 +220,8 @@ Partial Public Class frm_Tubo
 
         ' The pairing matches CaricaTubo, so each value returns to the field it was loaded
         ' from.
-        tubo.Ue_Imposta_2013 = CType(txtUiImposta.Text, Double)
-        tubo.Ui_Imposta_2013 = CType(txtUeImposta.Text, Double)
+        tubo.Ui_Imposta_2013 = CType(txtUiImposta.Text, Double)
+        tubo.Ue_Imposta_2013 = CType(txtUeImposta.Text, Double)
 
 
         tubo.chkStaffaggiLinea = chkStaffaggiLinea.Checked

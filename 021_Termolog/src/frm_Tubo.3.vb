@@ -320,10 +320,10 @@ Partial Public Class frm_Tubo
         chkEscludiRecupero_2013.Checked = tubo.boolEscludiRecupero_2013
 
         chkUiUeImposte.Checked = tubo.boolUiUeImposte_2013
-        ' The textbox named Ui holds Ue_Imposta_2013 and vice versa. SalvaTubo writes them back
-        ' the same crossed way, so change both places together.
-        txtUiImposta.Text = Format(tubo.Ue_Imposta_2013, "#,##0.000")
-        txtUeImposta.Text = Format(tubo.Ui_Imposta_2013, "#,##0.000")
+        ' The textbox named Ui holds Ui_Imposta_2013 and the one named Ue holds Ue_Imposta_2013.
+        ' SalvaTubo writes them back the same way, so change both places together.
+        txtUiImposta.Text = Format(tubo.Ui_Imposta_2013, "#,##0.000")
+        txtUeImposta.Text = Format(tubo.Ue_Imposta_2013, "#,##0.000")
 
         Mostra_ZoneClimatizzate()
 
@@ -336,19 +336,19 @@ Partial Public Class frm_Tubo
         ' Each of these assignments fires txt_TextChanged, which runs CalcolaU again. Values
         ' loaded later are not yet in place for the earlier recalculations.
         txtLambdaG.Text = Format(tubo.Lambda_G, "#,##0.000")
-        txtd.Text = Format(tubo.Diametro_est, "0")
+        txtd.Text = CStr(tubo.Diametro_est)
         txtLambda1.Text = Format(tubo.Lambda(1), "#,##0.000")
-        txtD1.Text = Format(tubo.Diametro(1), "0")
+        txtD1.Text = CStr(tubo.Diametro(1))
         txtLambda2.Text = Format(tubo.Lambda(2), "#,##0.000")
-        txtD2.Text = Format(tubo.Diametro(2), "0")
+        txtD2.Text = CStr(tubo.Diametro(2))
         txtLambda3.Text = Format(tubo.Lambda(3), "#,##0.000")
-        txtD3.Text = Format(tubo.Diametro(3), "0")
+        txtD3.Text = CStr(tubo.Diametro(3))
         txtLambda4.Text = Format(tubo.Lambda(4), "#,##0.000")
-        txtD4.Text = Format(tubo.Diametro(4), "0")
+        txtD4.Text = CStr(tubo.Diametro(4))
         txtLambda5.Text = Format(tubo.Lambda(5), "#,##0.000")
-        txtD5.Text = Format(tubo.Diametro(5), "0")
+        txtD5.Text = CStr(tubo.Diametro(5))
         txtLambda6.Text = Format(tubo.Lambda(6), "#,##0.000")
-        txtD6.Text = Format(tubo.Diametro(6), "0")
+        txtD6.Text = CStr(tubo.Diametro(6))
 
         lblAlfa.Text = Format(tubo.Alfa, "#,##0.00")
         txtz.Text = Format(tubo.Z, "#,##0.00")
@@ -539,9 +539,9 @@ Partial Public Class frm_Tubo
         tubo.boolEscludiRecupero_2013 = chkEscludiRecupero_2013.Checked
 
         tubo.boolUiUeImposte_2013 = chkUiUeImposte.Checked
-        ' Crossed pairing, matching CaricaTubo.
-        tubo.Ue_Imposta_2013 = CDbl(txtUiImposta.Text)
-        tubo.Ui_Imposta_2013 = CDbl(txtUeImposta.Text)
+        ' Same pairing as CaricaTubo.
+        tubo.Ui_Imposta_2013 = CDbl(txtUiImposta.Text)
+        tubo.Ue_Imposta_2013 = CDbl(txtUeImposta.Text)
 
         Registra_ZoneClimatizzate()
 
