@@ -193,8 +193,9 @@ Partial Public Class frm_Tubo
                         Else
                             SR = D(I - 1) 'm
                         End If
-                        som = som + (1 / (2 * lambda(I))) * Math.Log(D(I) / SR) + 1 / (Rconv * D(nStrotoli))
+                        som = som + (1 / (2 * lambda(I))) * Math.Log(D(I) / SR)
                     Next I
+                    som = som + 1 / (Rconv * D(nStrotoli))
                     ' Example with one layer, d = 20, D1 = 40, lambda 0.04 and alfa 10: the sum is
                     ' 12.5 * ln 2 + 1 / (10 * 0.04) = 8.664 + 2.5 = 11.164, so U = 3.1416 / 11.164
                     ' = 0.2814.
@@ -214,8 +215,9 @@ Partial Public Class frm_Tubo
                         End If
                         ' The ground term uses the outer diameter of the last layer and the depth
                         ' z, both in metres.
-                        som = som + (1 / (2 * lambda(I))) * Math.Log(D(I) / SR) + (1 / (2 * Reff)) * Math.Log((4 * z) / D(nStrotoli))
+                        som = som + (1 / (2 * lambda(I))) * Math.Log(D(I) / SR)
                     Next I
+                    som = som + (1 / (2 * Reff)) * Math.Log((4 * z) / D(nStrotoli))
                     U = Math.PI / som 'W/m kelvin
                 Case 5 'in coppia incasato nella muratura o interrate
                     Dim som As Double, Reff As Double, I As Int16, SR As Double, z As Double, E As Double
@@ -232,8 +234,9 @@ Partial Public Class frm_Tubo
                         Else
                             SR = D(I - 1) 'm
                         End If
-                        som = som + (1 / (2 * lambda(I))) * Math.Log(D(I) / SR) + (1 / (2 * Reff)) * Math.Log((4 * z) / D(nStrotoli)) + (1 / (2 * Reff)) * Math.Log(Math.Sqrt(1 + (4 * z ^ 2) / E ^ 2))
+                        som = som + (1 / (2 * lambda(I))) * Math.Log(D(I) / SR)
                     Next I
+                    som = som + (1 / (2 * Reff)) * Math.Log((4 * z) / D(nStrotoli)) + (1 / (2 * Reff)) * Math.Log(Math.Sqrt(1 + (4 * z ^ 2) / E ^ 2))
                     U = Math.PI / som 'W/m kelvin
                 Case 6 'precalcolate
                     ' The three cases follow the order "30%", "50%", "100%" in cmbPrecalcolate.
