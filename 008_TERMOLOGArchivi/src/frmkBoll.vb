@@ -243,7 +243,7 @@ Public Class frmkBoll
             kB = 0
         End If
 
-        txtKboll.Value = kB
+        If chkRicavaKboll.Checked Then txtKboll.Value = kB
 
     End Sub
 
