@@ -269,7 +269,8 @@ Public Class gestoreTestiSqlCe
         Dim vals As New List(Of elementoFrase)
         Dim reader As SqlCeDataReader = Nothing
 
-        ' The connection is left open after reading; only the reader is closed.
+        ' The connection is left open after reading; only the reader and command are closed.
+        Try
         reader = cmd.ExecuteReader
 
         While reader.Read
@@ -279,16 +280,19 @@ Public Class gestoreTestiSqlCe
             valore.ID = CInt(reader("ID"))
             valore.GUID = CStr(reader("GUID"))
             valore.protetto = CBool(reader("PROTETTO"))
-            valore.testo = CStr(reader("TESTO"))
+            valore.testo = TryCast(reader("TESTO"), String)
             valore.categoria = CStr(reader("TIPOLOGIA"))
             valore.preferito = CBool(reader("PREFERITO"))
-            valore.codice = CStr(reader("CODICE"))
+            valore.codice = TryCast(reader("CODICE"), String)
 
 
             vals.Add(valore)
         End While
 
-        reader.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            cmd.Dispose()
+        End Try
         Return vals
     End Function
 
@@ -441,7 +445,7 @@ Public Class gestoreTestiSqlCe
     Public Sub importaDaTxt(percorsoTxt As String)
         'legge il file TXT indicato ed inserisce tutte le frasi nel DB
 
-        Dim filestream As System.IO.StreamReader = System.IO.File.OpenText(percorsoTxt)
+        Using filestream As System.IO.StreamReader = System.IO.File.OpenText(percorsoTxt)
         Dim lineText As String = Nothing
         Dim counter As Integer = 0
         Dim isNewTitle As Boolean = False
@@ -484,6 +488,7 @@ Public Class gestoreTestiSqlCe
                 inserisciFrase(frase)
             End If
         End While
+        End Using
 
     End Sub
 
