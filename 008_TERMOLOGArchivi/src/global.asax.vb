@@ -40,12 +40,14 @@ Public Class clCollezioneVentilconvettori
                 Dim rdr As SqlServerCe.SqlCeDataReader
                 Dim clsItm As clVentilconvettore
                 rdr = comand.ExecuteReader
-                'ciclo lettura record
-                Do While rdr.Read
-                    clsItm = New clVentilconvettore
-                    clsItm.readDataFromRecord(rdr)
-                    Add(clsItm)
-                Loop
+                Using rdr
+                    'ciclo lettura record
+                    Do While rdr.Read
+                        clsItm = New clVentilconvettore
+                        clsItm.readDataFromRecord(rdr)
+                        Add(clsItm)
+                    Loop
+                End Using
             Catch ex As Exception
                 ' On error, the units read before the failure stay in the list.
                 TERMOLOG.Strumenti.LogWriter.Log.WriteException(ex)
