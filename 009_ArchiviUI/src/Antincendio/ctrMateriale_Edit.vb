@@ -57,7 +57,7 @@ Public Class ctrMateriale_Edit
         InitNumericTextbox(Me.txtPotCal, 1000000, 2, 0)
 
         'inizializzo la textbox
-        InitNumericTextbox(Me.txtPotCal, 1000000, 2, 0)
+        InitNumericTextbox(Me.txtFrattile, 1000000, 2, 0)
     End Sub
 
     Protected Overrides Sub ReLoad()
