@@ -139,7 +139,12 @@ Public Class ctrMateriali_Search
 
         ' The material is deleted from the database first, then removed from the in-memory
         ' collection, and only then does MyBase.Elimina run.
+        Err.Clear()
         materialeSelezionato.Delete()
+        If Err.Number <> 0 Then
+            Trace.WriteLine("ctrMateriali_Search.Elimina() - " & Err.Description)
+            Exit Sub
+        End If
         Materiali.Remove(materialeSelezionato)
         MyBase.Elimina()
     End Sub
