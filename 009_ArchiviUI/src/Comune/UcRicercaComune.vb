@@ -209,8 +209,8 @@ Public Class UcRicercaComune
 
     ''' <summary>
     ''' The buttons are enabled first and then editing is turned off for protected towns. Reversing
-    ''' these two steps would enable editing again. The town is looked up by its displayed name, not
-    ''' by its ID.
+    ''' these two steps would enable editing again. The town is looked up by its ID, not by its
+    ''' displayed name.
     ''' </summary>
     Protected Overrides Sub OnAfterNodeSelect(ByVal nodo As DevComponents.AdvTree.Node)
 
@@ -218,7 +218,7 @@ Public Class UcRicercaComune
         If nodo.Tag = TagNodi.Comune Then
             AbilitaBottoni(True)
             Dim AAA As New TERMOLOG.Archivi.Elementi.Comune
-            AAA.RetrieveFromDbSqlCE(nodo.Text, nomeDb)
+            AAA.RetrieveFromDbSqlCE(GetIDElementoNodo(nodo), nomeDb)
 
             If AAA.Protetto Then
                 MyBase.RaiseRichiestaAbilitazioneBottoni(UcSearchAndEdit.BottoniToolbar.BtnEditDettaglio, False)
