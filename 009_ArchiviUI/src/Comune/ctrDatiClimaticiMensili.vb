@@ -275,7 +275,7 @@ Public Class ctrDatiClimaticiMensili
             comune.Pe_2013(CInt(i - 1)) = CDbl(Me.Tabella2013(4, CInt(i)).CellValue) '4
             comune.DeltaTheta_2013(CInt(i - 1)) = CDbl(Me.Tabella2013(5, CInt(i)).CellValue) '5
         Next
-        _Modificato = False
+        If Err.Number = 0 Then _Modificato = False
     End Sub
     ''' <summary>
     ''' Saves only the first three rows. Pe and Δθ are never written back to the diagnosi.
@@ -288,12 +288,14 @@ Public Class ctrDatiClimaticiMensili
             diagnosi.Hh(CInt(i - 1)) = CDbl(Me.Tabella2013(2, CInt(i)).CellValue) '2
             diagnosi.Hd(CInt(i - 1)) = CDbl(Me.Tabella2013(3, CInt(i)).CellValue) '3
         Next
-        _Modificato = False
+        If Err.Number = 0 Then _Modificato = False
     End Sub
 #End Region
 
 
 #Region " GRAFICO "
+    Private ReadOnly fontTitoloGrafico As New Font("Tahoma", 8, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+    Private ReadOnly fontGrafico As New Font("Tahoma", 7, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
     Private Sub Grafico_Prepara(ByVal grafico As Syncfusion.Windows.Forms.Chart.ChartControl)
         On Error Resume Next
 
@@ -377,9 +379,9 @@ Public Class ctrDatiClimaticiMensili
         grafico.Series.Add(serie)
 
         'label su asse Y
-        grafico.Title.Font = New Font("Tahoma", 8, FontStyle.Bold, GraphicsUnit.Point, CType(0, Byte))
+        grafico.Title.Font = fontTitoloGrafico
         grafico.Title.Visible = False
-        grafico.Font = New Font("Tahoma", 7, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        grafico.Font = fontGrafico
         grafico.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
 
         If theDG(riga, 0).Text.ToLower.StartsWith("h") Then
@@ -394,8 +396,8 @@ Public Class ctrDatiClimaticiMensili
 
         grafico.PrimaryXAxis.Title = "Mesi"
 
-        grafico.PrimaryYAxis.Font = New Font("Tahoma", 7, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
-        grafico.PrimaryXAxis.Font = New Font("Tahoma", 7, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        grafico.PrimaryYAxis.Font = fontGrafico
+        grafico.PrimaryXAxis.Font = fontGrafico
         grafico.Series(0).Style.Interior = New Syncfusion.Drawing.BrushInfo(Color.FromArgb(255, 204, 0))
         grafico.Series(0).Style.Border.Color = Color.FromArgb(255, 204, 0)
         ' The Y axis always starts at 0.
@@ -512,6 +514,10 @@ Public Class ctrDatiClimaticiMensili
 
         Dim stringFormat As New StringFormat
         stringFormat.LineAlignment = StringAlignment.Center
+
+        brush.Dispose()
+        pen0.Dispose()
+        stringFormat.Dispose()
 
 
     End Sub
