@@ -282,7 +282,7 @@ Public Class ctrNuovoComuneDaRiferimento
     End Function
 
     Public Function Registra() As Boolean
-        On Error Resume Next
+        On Error GoTo ErroreRegistra
 
         If Not Me.Controlla() Then Return False
 
@@ -293,7 +293,7 @@ Public Class ctrNuovoComuneDaRiferimento
         Dim NuovoComune As New Elementi.Comune
         ' A fresh copy is read from the database, so the instance shown in the grid is left
         ' unchanged.
-        NuovoComune.RetrieveFromDbSqlCE(Me.lastIstanzaComune.ID, Programma.Nome_db)
+        If Not NuovoComune.RetrieveFromDbSqlCE(Me.lastIstanzaComune.ID, Programma.Nome_db) Then GoTo ErroreRegistra
 
         Dim en As New EN_ISO_DIS_52016.clEN_ISO_DIS_52016
         ' The hourly data is loaded into en.climate before the ID and GUID are cleared.
@@ -352,6 +352,12 @@ Public Class ctrNuovoComuneDaRiferimento
         Me._ComuneCreato = NuovoComune
 
         Return True
+
+ErroreRegistra:
+        MsgBox("Non è stato possibile creare il comune." & Environment.NewLine() & "Riprova più tardi.",
+               MsgBoxStyle.Exclamation,
+               My.Resources.Resources.Attenzione)
+        Return False
 
     End Function
 
