@@ -36,10 +36,14 @@ Public Class frmDownloadImmagineFromGoogle
                     IO.Directory.CreateDirectory(direct)
                 End If
                 Dim path As String = Mid(s, InStr(s, "imgurl"))
-                path = Strings.Left(path, InStr(path, "&w") - 1)
+                Dim fine As Integer = InStr(path, "&w")
+                If fine = 0 Then fine = InStr(path, "&")
+                If fine > 0 Then path = Strings.Left(path, fine - 1)
                 path = Replace(path, "imgurl=", "")
 
-                Dim estensione As String = Mid(path, InStrRev(path, "."))
+                Dim indirizzo As String = path
+                If InStr(indirizzo, "?") > 0 Then indirizzo = Strings.Left(indirizzo, InStr(indirizzo, "?") - 1)
+                Dim estensione As String = IO.Path.GetExtension(indirizzo)
 
                 ' At most 8 characters, with apostrophes and spaces turned into underscores, so
                 ' the name fits the file name.
@@ -57,11 +61,14 @@ Public Class frmDownloadImmagineFromGoogle
 
                 ' Removing the old file first makes the Exists check reflect this download only.
                 IO.File.Delete(img)
+                Err.Clear()
                 My.Computer.Network.DownloadFile(path, img)
-                If IO.File.Exists(img) Then
+                If Err.Number = 0 AndAlso IO.File.Exists(img) Then
                     TERMOLOG.Strumenti.Immagini.RicampionamentoImmagine(img, 200)
                 Else
                     MsgBox(My.Resources.Resources.Errore_durante_lo_scaricamento, vbInformation, My.Resources.Resources.Attenzione)
+                    Label1.Visible = False
+                    WebBrowser1.Visible = True
                     e.Cancel = True
                     Exit Sub
                 End If
