@@ -57,9 +57,11 @@ Public Class frmNuovoComuneDaRiferimento
     End Sub
 
     Private Sub Mostra()
-        On Error Resume Next
-
-        ctrComune.New_Load(comuneRiferimento)
+        Try
+            ctrComune.New_Load(comuneRiferimento)
+        Catch ex As Exception
+            MessageBox.Show("Errore nel caricamento del comune di riferimento: " & ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Function Registra() As Boolean
