@@ -68,8 +68,8 @@ Partial Public Class frm_Comune
 
   Public Sub New(ByVal _NomeComune As String)
 
-    ' With Resume Next, a failing step is skipped and construction goes on, so comune or diagnosi
-    ' can end up only partly loaded.
+    ' With Resume Next, a failing step is skipped and construction goes on; loading comune and
+    ' diagnosi is excluded, so a failure there is raised to the caller.
     On Error Resume Next
 
     InitializeComponent()
@@ -79,12 +79,14 @@ Partial Public Class frm_Comune
 
     Setta_nomeDB()
 
+    On Error GoTo 0
     comune = New Archivi.Elementi.Comune
     comune.RetrieveFromDb(_NomeComune, nomeDB, Nothing)
 
     diagnosi = New DIAGNOSI.clDiagnosi
     diagnosi.Inizializza(progettoCorrente)
     diagnosi.Carica(GeNometDiagnosi)
+    On Error Resume Next
     dataListener = New DataChangeListener
     dataListener.RegistraControllo(ExpandablePanelAnagrafica)
     dataListener.RegistraControllo(ExpandablePanelDatiProgetto)
@@ -223,19 +225,24 @@ Partial Public Class frm_Comune
 
   Private Sub Mostra()
 
-    On Error Resume Next
+    Try
 
-    ' Same rule as in the constructor: suspend, write the record into the controls, then resume
-    ' listening.
-    dataListener.SospendiListener()
+      ' Same rule as in the constructor: suspend, write the record into the controls, then resume
+      ' listening.
+      dataListener.SospendiListener()
 
-    WriteCampiToControllo()
+      WriteCampiToControllo()
 
-    dataListener.AttivaListener()
+    Finally
+      dataListener.AttivaListener()
+    End Try
 
   End Sub
 
   Private Sub WriteCampiToControllo()
+
+    ' A field that cannot be shown is skipped, and the fields after it are still shown.
+    On Error Resume Next
 
     chkItalia.Checked = comune.Nazione.ToLower.StartsWith("ital")
     txtNazione.Text = comune.Nazione
