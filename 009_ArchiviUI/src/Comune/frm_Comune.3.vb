@@ -441,13 +441,17 @@ Partial Public Class frm_Comune
     Private Sub WorkerOrario_DoWork(sender As Object, e As DoWorkEventArgs) Handles WorkerOrario.DoWork
         On Error Resume Next
         ' This runs on a background thread, so ImportaDatiOrari must not touch controls. Errors
-        ' are swallowed here, so RunWorkerCompleted never receives them in e.Error.
+        ' are rethrown here, so RunWorkerCompleted receives them in e.Error.
         ImportaDatiOrari()
+        Dim ex As Exception = Err.GetException()
+        On Error GoTo 0
+        If ex IsNot Nothing Then Throw ex
     End Sub
     Private Sub WorkerOrario_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles WorkerOrario.RunWorkerCompleted
         On Error Resume Next
         ' After a cancel, the hourly display keeps its previous content.
         If e.Cancelled Then Exit Sub
+        If e.Error IsNot Nothing Then MsgBox(e.Error.Message, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
         MostraDatiOrari()
     End Sub
 
