@@ -59,18 +59,19 @@ Imports System.Runtime.Serialization
 
 
     ''' <summary>
-    ''' Overwrites the file. Under On Error Resume Next any failure is ignored and the caller gets
-    ''' no signal, so a partly written file can remain.
+    ''' Overwrites the file. A failure to open, write or close the file is passed to the caller,
+    ''' and a partly written file can remain.
     ''' </summary>
     Public Sub salva(ByVal filename As String) 'ok ripulito
-        On Error Resume Next
-
         Dim fs As New System.IO.StreamWriter(filename)
-        Dim writer As New XmlTextWriter(fs)
+        Try
+            Dim writer As New XmlTextWriter(fs)
 
-        WriteXml(writer)
-        writer.Close()
-        fs.Close()
+            WriteXml(writer)
+            writer.Close()
+        Finally
+            fs.Close()
+        End Try
 
     End Sub
 
@@ -92,10 +93,16 @@ Imports System.Runtime.Serialization
         ' fetch other resources.
         reader.XmlResolver = Nothing
 
+        Err.Clear()
         ReadXml(reader)
+        Dim erroreLettura As Exception = Err.GetException()
 
         reader.Close()
         fs.Close()
+        If erroreLettura IsNot Nothing Then
+            On Error GoTo 0
+            Throw erroreLettura
+        End If
 
 
         ' ricreo i guid
@@ -232,8 +239,6 @@ Imports System.Runtime.Serialization
     ''' its list unchanged.
     ''' </summary>
     Public Sub ReadXml(reader As XmlReader) Implements IXmlSerializable.ReadXml
-
-        On Error Resume Next
 
 
         ' preparazione
@@ -584,7 +589,7 @@ Imports System.Runtime.Serialization
 
 
             ' Consumes the closing "I". If a section was skipped or malformed, this call fails and
-            ' the error is ignored.
+            ' the error reaches the caller.
             reader.ReadEndElement()
         End If
 

@@ -52,11 +52,12 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         ' was given.
         If Impianto Is Nothing Then Impianto = New clWizardImpianti
         ' Errors from here on are skipped, so a missing or unreadable state file still opens the
-        ' wizard with a new or partly loaded Impianto.
+        ' wizard, with a new Impianto.
         On Error Resume Next
 
         Dim pathProgetto As String = IO.Path.Combine(ClGlobal.folderTemp, "script\wizardimpianto.txt")
         Impianto.carica(pathProgetto)
+        If Err.Number <> 0 Then Impianto = New clWizardImpianti
 
         CtrWizardImpianti_Wizard1.impianto = Impianto
         CtrWizardImpianti_Wizard1.New_Load()
