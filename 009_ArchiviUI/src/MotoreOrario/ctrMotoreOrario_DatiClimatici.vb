@@ -153,7 +153,7 @@ Public Class ctrMotoreOrario_DatiClimatici
         ' Saturday 5.
         Dim settimana As Integer = CInt(_dataInizio.DayOfWeek)
         If settimana = 0 Then
-            settimana = 7
+            settimana = 6
         Else
             settimana -= 1
         End If
@@ -529,6 +529,7 @@ Public Class ctrMotoreOrario_DatiClimatici
     Public Sub Stampa(dove As Syncfusion.Windows.Forms.Chart.ChartControl)
         On Error Resume Next
 
+        If printPreviewDialog1 IsNot Nothing Then printPreviewDialog1.Dispose()
         printPreviewDialog1 = New PrintPreviewDialog()
         ' The preview prints the chart's own PrintDocument.
         printPreviewDialog1.Document = dove.PrintDocument
@@ -907,7 +908,7 @@ Public Class ctrMotoreOrario_DatiClimatici
 
                             If Me.DatiClima(i).week <> settimana Then
                                 tipo = Me.DatiClima(i).week.ToString
-                                Me.ChartControl1.PrimaryXAxis.Labels.Add(New ChartAxisLabel(tipo, Color.Black, font, (numMedio - indexInizio)))
+                                Me.ChartControl1.PrimaryXAxis.Labels.Add(New ChartAxisLabel(tipo, Color.Black, font, numMedio))
                                 settimana = Me.DatiClima(i).week
                             End If
                             valMedio = 0
@@ -1113,14 +1114,10 @@ Public Class ctrMotoreOrario_DatiClimatici
         data = data.Date
 
         ' Gives the index of the first hour of the day: whole days since the first record times
-        ' 24, plus 1 once past the first day. Example with data starting 1 January: 3 January is 2
-        ' days, so 48, then 49. 1 January gives 0. Dates before the start give a negative result,
-        ' which callers treat as out of range.
+        ' 24. Example with data starting 1 January: 3 January is 2 days, so 48. 1 January gives
+        ' 0. Dates before the start give a negative result, which callers treat as out of range.
         Dim ore As Integer = CInt(DateDiff(DateInterval.Day, inizioMese, data, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1))
         ore *= 24
-        If ore > 0 Then
-            ore += 1
-        End If
         Me.ToolTip1.SetToolTip(Me.MonthCalendar2, Me.MonthCalendar2.SelectionStart.ToLongDateString)
         Me.ToolTip1.SetToolTip(Me.MonthCalendar3, Me.MonthCalendar3.SelectionStart.ToLongDateString)
         Return ore
