@@ -444,7 +444,7 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
             ' The first row with an empty month cell ends the data, so that row and every row
             ' after it are not exported.
-            If String.IsNullOrEmpty(dlr(Me.cmbCol_Mese.Text)) Then Exit For
+            If String.IsNullOrEmpty(Convert.ToString(dlr(Me.cmbCol_Mese.Text))) Then Exit For
 
 
             cnt += 1
@@ -458,6 +458,7 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
             End If
 
 
+            Err.Clear()
             If Me.cmbCol_Anno.SelectedIndex > 0 Then
                 splittedLine(0) = CInt(dlr(Me.cmbCol_Anno.Text))
             Else
@@ -498,6 +499,12 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
             End Select
 
+            If Err.Number <> 0 Then
+                MsgBox(String.Format("Valore non valido nella riga {0} dei dati", Me.pDatiClimatici.Rows.IndexOf(dlr) + 1), MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+                Me.FileCSV_DatiClimatici = Nothing
+                Exit Sub
+            End If
+
             buildCSV.AppendLine(String.Join(";", splittedLine))
 
         Next
@@ -523,10 +530,13 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
         On Error Resume Next
         Me.Progress.Value = 0
+        If Me.FileCSV_DatiClimatici Is Nothing Then Exit Sub
 
         ' Comune must be set by the caller before the last page is reached, because its name,
         ' coordinates and time zone go with the imported data.
+        Err.Clear()
         Me._ComuneImportato = Me.MotoreOrario.ImportaDatiDaENISOCSV(Me.FileCSV_DatiClimatici, Me.Comune.Nome, Me.Comune.Latitudine, Me.Comune.Longitudine, Me.Comune.TimeZone, Me.chkRicalcola.Checked, Me.Progress, Tailored)
+        If Err.Number <> 0 Then Me._ComuneImportato = Nothing
 
         File.Delete(Me.FileCSV_DatiClimatici)
 
@@ -675,7 +685,8 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
 
     Private Sub Wizard1_WizardPageChanged(sender As Object, e As WizardPageChangeEventArgs) Handles Wizard1.WizardPageChanged
 
-        ' The import runs on entering the last page, and the wizard then finishes by itself. For
+        ' The import runs on entering the last page, and the wizard then finishes by itself, or
+        ' closes as cancelled when nothing was imported. For
         ' EPW this page follows the first one directly because the column page was removed.
         If e.NewPage Is Me.WizardPageFine Then
 
@@ -699,6 +710,14 @@ Public Class frmMotoreOrario_ImportaDatiClimatici
             End Select
 
             Me.Cursor = Cursors.Default
+
+            If Me.ComuneImportato Is Nothing Then
+                Me.Progress.Text = "Importazione non riuscita"
+                MsgBox("Importazione non riuscita", MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+                Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+                Me.Close()
+                Exit Sub
+            End If
 
             Me.Progress.Text = "Importazione terminata con successo"
             Me.Progress.Value = Me.Progress.Maximum
