@@ -142,7 +142,7 @@ Partial Friend Class MyApplication
                 If i < rs.FieldCount - 1 Then s.Append(",")
                 s.AppendLine()
             Next
-            s.AppendLine(",")
+            If s(s.Length - 3) <> "," Then s.AppendLine(",")
             s.AppendLine($"""Rischi"": [")
             Dim cmdi = cnn.CreateCommand
             ' Linked risks carry nome, guid and the link's prob and grav, not the local id.
@@ -156,8 +156,11 @@ Partial Friend Class MyApplication
                     If j < rsi.FieldCount - 1 Then s.Append(",")
                     s.AppendLine()
                 Next
+                If s(s.Length - 3) = "," Then s(s.Length - 3) = " "
                 s.Append("},")
             End While
+            rsi.Close()
+            cmdi.Dispose()
             ' Every element ends with "},", so this overwrites the final comma. With no linked
             ' rows the overwritten character is the newline after "[", and the array stays empty
             ' and valid.
@@ -181,6 +184,8 @@ Partial Friend Class MyApplication
                 Next
                 s.Append("},")
             End While
+            rsk.Close()
+            cmdk.Dispose()
             s(s.Length - 1) = " "
 
             s.AppendLine("]") 'dpi
@@ -223,6 +228,7 @@ Partial Friend Class MyApplication
                     If j < rsi.FieldCount - 1 Then s.Append(",")
                     s.AppendLine()
                 Next
+                If s(s.Length - 3) = "," Then s(s.Length - 3) = " "
                 s.Append("},")
             End While
             s(s.Length - 1) = " "
@@ -402,7 +408,7 @@ Partial Friend Class MyApplication
                 If i < rs.FieldCount - 1 Then s.Append(",")
                 s.AppendLine()
             Next
-            s.AppendLine(",")
+            If s(s.Length - 3) <> "," Then s.AppendLine(",")
             s.AppendLine($"""Rischi"": [")
             Dim cmdi = cnn.CreateCommand
             cmdi.CommandText = "SELECT rischi.nome,rischi.guid,Attrezzi_Rischi.prob,Attrezzi_Rischi.grav  FROM Attrezzi_Rischi INNER JOIN Rischi ON attrezzi_rischi.Idrischio = rischi.id WHERE idattrezzo=@id"
@@ -415,6 +421,7 @@ Partial Friend Class MyApplication
                     If j < rsi.FieldCount - 1 Then s.Append(",")
                     s.AppendLine()
                 Next
+                If s(s.Length - 3) = "," Then s(s.Length - 3) = " "
                 s.Append("},")
             End While
             s(s.Length - 1) = " "
@@ -470,6 +477,7 @@ Partial Friend Class MyApplication
             If i < rs.FieldCount - 1 Then s.Append(",")
             s.AppendLine()
         Next
+        If s(s.Length - 3) = "," Then s(s.Length - 3) = " "
 
         ' Each section starts with its own comma, so the sections follow the Cantiere columns
         ' inside the same object.
@@ -487,6 +495,7 @@ Partial Friend Class MyApplication
                     If z < rsf.FieldCount - 1 Then s.Append(",")
                     s.AppendLine()
                 Next
+                If s(s.Length - 3) = "," Then s(s.Length - 3) = " "
 
                 s.Append("},")
             End While
@@ -592,7 +601,7 @@ Partial Friend Class MyApplication
             Case rs.GetFieldType(i).Name = "DateTime"
                 ' The date is quoted text in the format of the current culture's ToString.
                 s.Append(""""c & rs.GetName(i) & """: """ & rs(i).ToString & """")
-            Case rs.GetFieldType(i).Name = "Int32", rs.GetFieldType(i).Name = "Integer", rs.GetFieldType(i).Name = "Long"
+            Case rs.GetFieldType(i).Name = "Int32", rs.GetFieldType(i).Name = "Integer", rs.GetFieldType(i).Name = "Long", rs.GetFieldType(i).Name = "Int64", rs.GetFieldType(i).Name = "Int16"
                 s.Append(""""c & rs.GetName(i) & """: " & Str(rs(i)))
             Case rs.GetFieldType(i).Name = "Byte"
                 s.Append(""""c & rs.GetName(i) & """: " & Str(rs(i)))
