@@ -624,6 +624,7 @@ Public Class clWizardImpianti_Helper
         ' The dialog result is not checked.
         terminali = fTerm.Terminali
         connessioni = fTerm.Connessioni
+        fTerm.Dispose()
     End Sub
 
     ''' <summary>
