@@ -148,7 +148,7 @@ Public Class ctrAlberoGeneratori
     Public Sub New_Load()
         If BackgroundWorker1.IsBusy Then BackgroundWorker1.CancelAsync()
 
-        If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
+        If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync(txtCercaGenerale.Text)
     End Sub
 
     Private Sub Aggiorna(Optional ByVal idM As Integer = -1)
@@ -242,7 +242,8 @@ Public Class ctrAlberoGeneratori
                 sistemaG = Generatore.E_SISTEMA_GENERAZIONE.COGENERATORE
 
             Case e_tipo_newgen.Teleriscaldamento
-                em = 0
+                ' Its editor stores kem in PotenzaTarga, so the value has no unit.
+                em = ""
                 sistemaG = Generatore.E_SISTEMA_GENERAZIONE.TELERISCALDAMENTO
 
             Case e_tipo_newgen.PDCGeotermica
@@ -634,7 +635,19 @@ Public Class ctrAlberoGeneratori
         If MsgBox(My.Resources.Resources.Elimino_il_generatore_selezion, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
 
 
+        Err.Clear()
         Elementi.Generatore.DeleteFromDB(Programma.Nome_db(), id)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+            Exit Sub
+        End If
+        If pGeneratori IsNot Nothing Then
+            Dim eliminato As Elementi.Generatore = Nothing
+            For Each c As Elementi.Generatore In pGeneratori
+                If c.Id = id Then eliminato = c
+            Next
+            If eliminato IsNot Nothing Then pGeneratori.Remove(eliminato)
+        End If
 
 
         AdvTree1.BeginUpdate()
@@ -681,6 +694,7 @@ Public Class ctrAlberoGeneratori
 
                         Mostra(f.id)
                     End If
+                    f.Dispose()
                 Else
                     Using f As New frmSingoloGeneratore(ClGlobal.folderTemp, id)
                         If f.ShowDialog() = DialogResult.OK Then
@@ -702,6 +716,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.idGen)
                 End If
+                f.Dispose()
             Case frmGeneratoriNew.E_TIPO_GENERATORE.TELERISCALDAMENTO
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.teleriscaldamento, id)
 
@@ -711,6 +726,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case frmGeneratoriNew.E_TIPO_GENERATORE.BIOMASSE
                 If TipoGen = e_tipo_newgen.Camino Then
                     Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.camino, id)
@@ -721,6 +737,7 @@ Public Class ctrAlberoGeneratori
 
                         Mostra(f.id)
                     End If
+                    f.Dispose()
                 Else
                     Using f As New frmSingoloGeneratore(ClGlobal.folderTemp, id)
                         If f.ShowDialog() = DialogResult.OK Then
@@ -741,6 +758,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.idGen)
                 End If
+                f.Dispose()
             Case frmGeneratoriNew.E_TIPO_GENERATORE.TERMOCONVETTORIGAS
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.termoconvettoriGas, id)
 
@@ -750,6 +768,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case frmGeneratoriNew.E_TIPO_GENERATORE.TERMOCONVETTORIELETTRICI
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.termoconvettoriElettrici, id)
 
@@ -759,6 +778,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case frmGeneratoriNew.E_TIPO_GENERATORE.BOILER
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.boiler, id)
 
@@ -768,6 +788,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case frmGeneratoriNew.E_TIPO_GENERATORE.SCALDAACQUAGAS
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.H2O, id)
 
@@ -777,6 +798,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
 
         End Select
 
@@ -917,6 +939,7 @@ Public Class ctrAlberoGeneratori
                     pGeneratori.Clear()
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case 0
                 Using f As New frmSingoloGeneratore(ClGlobal.folderTemp, 0)
                     ' The preselected indices depend on the item order in frmSingoloGeneratore's
@@ -969,6 +992,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.idGen)
                 End If
+                f.Dispose()
             Case 2
 
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.teleriscaldamento, 0)
@@ -979,6 +1003,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case 3
                 ' Code 3 serves both CaldaiaABiomassa and Camino; Camino opens its own form.
                 If TipoGen = e_tipo_newgen.Camino Then
@@ -992,6 +1017,7 @@ Public Class ctrAlberoGeneratori
 
                         Mostra(f.id)
                     End If
+                    f.Dispose()
                 Else
                     Using f As New frmSingoloGeneratore(ClGlobal.folderTemp, 0)
                         f.cmbSistemaGenerazione.SelectedIndex = 3
@@ -1016,6 +1042,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.idGen)
                 End If
+                f.Dispose()
             Case 5
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.termoconvettoriGas, 0)
 
@@ -1025,6 +1052,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
 
             Case 6
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.termoconvettoriElettrici, 0)
@@ -1036,6 +1064,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case 7
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.boiler, 0)
 
@@ -1046,6 +1075,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
             Case 8
                 Dim f As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.H2O, 0)
 
@@ -1056,6 +1086,7 @@ Public Class ctrAlberoGeneratori
 
                     Mostra(f.id)
                 End If
+                f.Dispose()
         End Select
 
     End Sub
@@ -1072,7 +1103,7 @@ Public Class ctrAlberoGeneratori
         If BackgroundWorker1.IsBusy Then BackgroundWorker1.CancelAsync()
 
 
-        If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
+        If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync(txtCercaGenerale.Text)
 
     End Sub
 
@@ -1173,20 +1204,22 @@ Public Class ctrAlberoGeneratori
         ' The collection is reloaded from the database only when it is empty, or when the search
         ' text, sort order or favourites flag changed since the last load. Calling
         ' pGeneratori.Clear() before Mostra therefore forces a reload.
+        Dim testo As String = CStr(e.Argument)
         If pGeneratori Is Nothing OrElse
             pGeneratori.Count = 0 OrElse
-            pOldRicerca <> txtCercaGenerale.Text OrElse
+            pOldRicerca <> testo OrElse
             pOrdina <> pOldOrdina OrElse
             pOldPreferiti <> SoloPreferiti Then
-            pGeneratori = New clCollezioneGeneratori
-            pGeneratori.retrieveFromDBFast(Programma.Nome_db(), txtCercaGenerale.Text, pOrdina, SoloPreferiti, False)
+            Dim nuovi As New clCollezioneGeneratori
+            nuovi.retrieveFromDBFast(Programma.Nome_db(), testo, pOrdina, SoloPreferiti, False)
+            pGeneratori = nuovi
 
 
         End If
         ' These are updated even when no reload happened, so they always hold the values of the
         ' last run.
         pOldOrdina = pOrdina
-        pOldRicerca = txtCercaGenerale.Text
+        pOldRicerca = testo
         pOldPreferiti = SoloPreferiti
     End Sub
 
@@ -1288,6 +1321,12 @@ Public Class ctrAlberoGeneratori
 
 
                 g.WriteOnDB(Programma.Nome_db(), id, False, False)
+
+                If pGeneratori IsNot Nothing Then
+                    For Each c As Generatore In pGeneratori
+                        If c.Id = id Then c.Preferito = g.Preferito
+                    Next
+                End If
 
             End If
         End If
