@@ -13,6 +13,7 @@ Public Class ctrArchivio_Bollitori_Seleziona
 
 
     Dim pAccumuli As TERMOLOG.Archivi.cl_CollezioneAccumulo
+    Dim pFiltro As String = ""
 
 
 #End Region
@@ -31,11 +32,12 @@ Public Class ctrArchivio_Bollitori_Seleziona
         initForm()
 
 
-        ' The cached list is reused only when it is non-empty and the search box is empty; any
+        ' The cached list is reused only when it is non-empty, unfiltered and the search box is empty; any
         ' search text triggers a fresh database query filtered by that text.
-        If pAccumuli Is Nothing OrElse pAccumuli.Count = 0 OrElse Not Me.txtCerca.Text = "" Then
+        If pAccumuli Is Nothing OrElse pAccumuli.Count = 0 OrElse Not Me.txtCerca.Text = "" OrElse Not pFiltro = "" Then
             pAccumuli = New TERMOLOG.Archivi.cl_CollezioneAccumulo
             pAccumuli.retrieveFromDBFast(TERMOLOG.Strumenti.Programma.Nome_db, Me.txtCerca.Text, False)
+            pFiltro = Me.txtCerca.Text
         End If
 
         'gestisco le immagini solo quando carico e all'inizo
@@ -83,7 +85,7 @@ Public Class ctrArchivio_Bollitori_Seleziona
 
             ic.Style = myStyle_i
 
-            ic.Cells.Add(New DevComponents.AdvTree.Cell(TERMOLOG.Archivi.Elementi.Generatore.Testo_Combustibile(CType(CInt(io_c.VolumeAccumulo), TERMOLOG.Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN))))
+            ic.Cells.Add(New DevComponents.AdvTree.Cell(io_c.VolumeAccumulo.ToString))
             ic.Cells(ic.Cells.Count - 1).StyleNormal = myStyle_es
 
             ' Servizio must be 0 to 5; for example, 0 shows "H" and 5 shows "H W C".
