@@ -137,7 +137,8 @@ Public Class ctrArchivio_Generatori_AriaCalda
         ogg.Protetto = False
         ogg.Visibile = True
 
-        ogg.WriteOnDB([Shared].Programma.Nome_db, id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If ogg.WriteOnDB([Shared].Programma.Nome_db, id, False, False) = 0 Then Return False
 
         ' Keeps id on the written record, so a later Registra or New_Load works on it.
         Me.id = ogg.Id

@@ -45,7 +45,11 @@ Public Class ctrArchivio_Generatori_Boiler
         Dim uGenerat As New TERMOLOG.Archivi.Elementi.Generatore
         ' An existing record is read first, so the fields not set below keep their stored values;
         ' an id of 0 or less starts a new record.
-        If id > 0 Then uGenerat.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
+        If id > 0 Then
+            uGenerat.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
+            ' A read that fails leaves the id unset (a stored field that does not convert only leaves Err set).
+            If uGenerat.Id <> id Then Return False
+        End If
 
         uGenerat.SistemaGenerazione = TERMOLOG.Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.BOILER
         uGenerat.Marca = CtrArchivio_Generatori_Produttore1.Marca
@@ -67,7 +71,8 @@ Public Class ctrArchivio_Generatori_Boiler
         uGenerat.Note = ""
         uGenerat.Protetto = False
         uGenerat.Visibile = True
-        uGenerat.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If uGenerat.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, id, False, False) = 0 Then Return False
         ' The id is taken back from the written record and passed to the next save.
         id = uGenerat.Id
         Return True

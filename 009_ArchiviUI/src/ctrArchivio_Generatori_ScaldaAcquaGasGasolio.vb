@@ -85,7 +85,8 @@ Public Class ctrArchivio_Generatori_ScaldaAcquaGasGasolio
         temp.Protetto = False
         temp.Visibile = True
 
-        temp.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, Me.id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If temp.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, Me.id, False, False) = 0 Then Return False
         ' Keeping the id written by WriteOnDB makes later New_Load and Registra calls retrieve
         ' this record first.
         Me.id = temp.Id

@@ -73,7 +73,8 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Elettrico
         objgeneratore.Protetto = False
         objgeneratore.Visibile = True
 
-        objgeneratore.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If objgeneratore.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, id, False, False) = 0 Then Return False
         ' id takes the saved record's Id, so later New_Load and Registra calls retrieve that
         ' record.
         id = objgeneratore.Id
