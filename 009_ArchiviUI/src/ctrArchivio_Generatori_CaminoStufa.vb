@@ -55,8 +55,8 @@ Public Class ctrArchivio_Generatori_CaminoStufa
         Me.CtrArchivio_Generatori_Produttore1.setFocus()
     End Sub
     ''' <summary>
-    ''' Always returns True. Under On Error Resume Next a failing step is skipped and the following
-    ''' ones still run.
+    ''' Returns False if the fuel text conversion or the database write fails. Under On Error Resume
+    ''' Next any other failing step is skipped and the following ones still run.
     ''' </summary>
     Function Registra() As Boolean
         On Error Resume Next
@@ -75,11 +75,13 @@ Public Class ctrArchivio_Generatori_CaminoStufa
         myGeneratore.Nome = Me.CtrArchivio_Generatori_Produttore1.Modello
 
         ' An empty fuel text is saved as ALTRO.
+        Err.Clear()
         If String.IsNullOrEmpty(Me.CtrArchivio_Generatori_Produttore1.Combustibile) Then
             myGeneratore.Combustibile = Generatore.E_COMBUSTIBILE_GEN.BIOMASSE_LEGNA
         Else
             myGeneratore.Combustibile = Generatore.FromTestoToCombustibile(Me.CtrArchivio_Generatori_Produttore1.Combustibile)
         End If
+        If Err.Number <> 0 Then Return False
 
         myGeneratore.Fluido = Generatore.E_FLUIDO.ARIA
         myGeneratore.Utilizzo = Generatore.E_UTILIZZO.RISCALDAMENTO
@@ -103,7 +105,8 @@ Public Class ctrArchivio_Generatori_CaminoStufa
         myGeneratore.Visibile = True
 
 
-        myGeneratore.WriteOnDB(Strumenti.Programma.Nome_db, Me.id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If myGeneratore.WriteOnDB(Strumenti.Programma.Nome_db, Me.id, False, False) = 0 Then Return False
         ' Taking the id back after the write makes a second save update the same record instead of
         ' adding another.
         Me.id = myGeneratore.Id
