@@ -183,7 +183,7 @@ Public Class ctrArchivio_Generatori_Produttore
 #End Region
 
   Private Sub abilitaDisabilita()
-    Dim pFluidoSelezionatoDefault As Integer
+    Dim pFluidoSelezionatoDefault As Integer = -1
 
     On Error Resume Next
 
