@@ -143,6 +143,10 @@ Public Class ctrArchivio_Bollitori_Seleziona
         AdvTree1.Columns(1).Width.Absolute = 100
         AdvTree1.Columns(2).Width.Absolute = 80
         AdvTree1.Columns(3).Width.Absolute = 80
+        ' The designer's columns after these four hold nothing.
+        For c = 4 To AdvTree1.Columns.Count - 1
+            AdvTree1.Columns(c).Visible = False
+        Next
         ' The first column takes the remaining width after the 260 px of columns 1 to 3, the
         ' scrollbar and 3 px per other column. For example, 657 - 17 - 260 - 18 = 362.
         AdvTree1.Columns(0).Width.Absolute = (AdvTree1.Width - SystemInformation.VerticalScrollBarWidth - 260) - (3 * (AdvTree1.Columns.Count - 1))

@@ -190,6 +190,7 @@ Public Class ctrArchivio_Generatori_Seleziona
         AdvTree1.Columns(3).Width.Absolute = 80
         AdvTree1.Columns(4).Width.Absolute = 100
         AdvTree1.Columns(5).Width.Absolute = 120
+        AdvTree1.Columns(6).Visible = False
         ' Column 0 takes the leftover width. With a tree 928 wide, a 17 px scroll bar and no
         ' "tipo" column, it is 928-17-360-24 = 527.
         AdvTree1.Columns(0).Width.Absolute = AdvTree1.Width - Forms.SystemInformation.VerticalScrollBarWidth

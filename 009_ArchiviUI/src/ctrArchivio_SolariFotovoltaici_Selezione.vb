@@ -108,6 +108,10 @@ Public Class ctrArchivio_SolariFotovoltaici_Selezione
         Me.AdvTree1.Columns(1).Width.Absolute = 100
         Me.AdvTree1.Columns(2).Width.Absolute = 80
         Me.AdvTree1.Columns(3).Width.Absolute = 80
+        ' The designer's columns after these four hold nothing.
+        For c = 4 To Me.AdvTree1.Columns.Count - 1
+            Me.AdvTree1.Columns(c).Visible = False
+        Next
 
         ' Column 0 takes the width left after the scroll bar, the 260 pixels of columns 1 to 3 and
         ' 3 pixels per other column. For example, 752 - 17 - 260 - 3 * 6 = 457.

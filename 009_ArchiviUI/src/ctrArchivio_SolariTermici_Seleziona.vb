@@ -148,6 +148,10 @@ Public Class ctrArchivio_SolariTermici_Seleziona
         Me.AdvTree1.Columns(1).Width.Absolute = 100
         Me.AdvTree1.Columns(2).Width.Absolute = 80
         Me.AdvTree1.Columns(3).Width.Absolute = 80
+        ' The designer's columns after these four hold nothing.
+        For c = 4 To Me.AdvTree1.Columns.Count - 1
+            Me.AdvTree1.Columns(c).Visible = False
+        Next
         ' The other three columns take 260 in total. For example, a width of 722 with a 17 px
         ' scrollbar and 7 columns gives 722 - 17 - 260 - 18 = 427.
         Me.AdvTree1.Columns(0).Width.Absolute = Me.AdvTree1.Width - SystemInformation.VerticalScrollBarWidth - 260 - 3 * (Me.AdvTree1.Columns.Count - 1)
