@@ -50,8 +50,7 @@ Public Class ctrArchivio_Generatori_Teleriscaldamento
 
 
     Public Function Registra() As Boolean
-        ' Under Resume Next a failing CSng leaves that factor at its previous value, and the save
-        ' still goes ahead.
+        ' A factor field that holds no number saves 0; a failing database write returns False.
         On Error Resume Next
         Dim mpc As New Archivi.Elementi.Generatore
         ' An existing record is loaded first, so fields not set below keep their stored values. An
@@ -74,8 +73,8 @@ Public Class ctrArchivio_Generatori_Teleriscaldamento
         ' A zero emission factor rejects the save before anything is written, so the caller gets
         ' False and the record stays unchanged.
         If (mpc.kem <= 0) Then Return False
-        mpc.fpren = CSng(txtfpren.Text)
-        mpc.fpnren = CSng(txtfpnren.Text)
+        mpc.fpren = txtfpren.Value
+        mpc.fpnren = txtfpnren.Value
 
         mpc.Autore = Abilitazione.CodiceClienteStrong
         mpc.Programma = Programma.NomeProgramma("")
@@ -84,7 +83,8 @@ Public Class ctrArchivio_Generatori_Teleriscaldamento
         mpc.Protetto = False
         mpc.Visibile = True
 
-        mpc.WriteOnDB(Programma.Nome_db, id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If mpc.WriteOnDB(Programma.Nome_db, id, False, False) = 0 Then Return False
 
         ' Later calls to Registra then update this record instead of adding another.
         id = mpc.Id
