@@ -34,6 +34,7 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Gas
             objgeneratore.RetrieveFromId(TERMOLOG.Strumenti.Programma.Nome_db, id)
 
             CtrArchivio_Generatori_Produttore1.Marca = objgeneratore.Marca
+            CtrArchivio_Generatori_Produttore1.Combustibile = If(objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.GPL, E_COMBUSTIBILE_GEN.GPL.ToString(), "Metano")
             CtrArchivio_Generatori_Produttore1.Modello = objgeneratore.Modello
             CtrArchivio_Generatori_Produttore1.Descrizione = objgeneratore.Descrizione
             CtrArchivio_Generatori_Produttore1.Funzionamento = objgeneratore.Funzionamento
@@ -53,10 +54,10 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Gas
 
         objgeneratore.Marca = CtrArchivio_Generatori_Produttore1.Marca
         objgeneratore.Nome = CtrArchivio_Generatori_Produttore1.Modello
-        ' Only 1 saves GPL; 0 and any other value save METANO.
-        Select Case CtrArchivio_Generatori_Produttore1.Combustibile
-            Case 0 : objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.METANO : Exit Select
-            Case 1 : objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.GPL : Exit Select
+        ' Only the GPL name saves GPL; Metano and any other value save METANO.
+        Select Case UCase(CStr(CtrArchivio_Generatori_Produttore1.Combustibile))
+            Case UCase(E_COMBUSTIBILE_GEN.METANO.ToString()) : objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.METANO : Exit Select
+            Case UCase(E_COMBUSTIBILE_GEN.GPL.ToString()) : objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.GPL : Exit Select
             Case Else : objgeneratore.Combustibile = E_COMBUSTIBILE_GEN.METANO : Exit Select
         End Select
         ' Fluid, use and installation are fixed for this type.
@@ -81,7 +82,8 @@ Public Class ctrArchivio_Generatori_Termoconvettore_Gas
         objgeneratore.Protetto = False
         objgeneratore.Visibile = True
 
-        objgeneratore.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, id, False, False)
+        ' WriteOnDB logs its own failures and returns 0 for them.
+        If objgeneratore.WriteOnDB(TERMOLOG.Strumenti.Programma.Nome_db, id, False, False) = 0 Then Return False
         ' id takes the saved record's Id, so the next New_Load or Registra retrieves this record.
         id = objgeneratore.Id
         Return True
