@@ -156,6 +156,7 @@ Public Class ctrArchivio_PulsantieRicerca
         pOrdine = CType(sender, DevComponents.DotNetBar.ButtonItem).Tag
         CType(sender, DevComponents.DotNetBar.ButtonItem).Checked = True
 
+        On Error GoTo 0
         RaiseEvent Aggiorna(Me, New EventArgs)
     End Sub
 
@@ -171,6 +172,7 @@ Public Class ctrArchivio_PulsantieRicerca
         ' Aggiorna.
         If sender.tag <> "" Then Exit Sub
 
+        On Error GoTo 0
         RaiseEvent Aggiorna(Me, New EventArgs)
     End Sub
 
