@@ -17,13 +17,17 @@ Public Class ctrArchivio_SolariFotovoltaici_Selezione
     Public serveW As Boolean
     Dim pPannelliSolariFotovoltaici As TERMOLOG.Archivi.Elementi.clCollezione_PannelliFotovoltaici
     Public Sub new_load()
-        On Error Resume Next
+        On Error GoTo Errore
+        Dim inAggiornamento As Boolean
         initForm()
         ' The archive is read again only when nothing is cached yet or the search box has text;
         ' otherwise the collection already loaded is reused.
         If pPannelliSolariFotovoltaici Is Nothing OrElse pPannelliSolariFotovoltaici.Count = 0 OrElse txtCerca.Text <> "" Then
             pPannelliSolariFotovoltaici = New TERMOLOG.Archivi.Elementi.clCollezione_PannelliFotovoltaici
+            Err.Clear()
             pPannelliSolariFotovoltaici.readFromDBFastLite(Nothing, New Date(1970, 1, 1))
+            ' The read logs its own failures; an archive that does not open leaves its error in Err.
+            If Err.Number <> 0 Then GoTo Errore
         End If
         Dim imageFolder As Bitmap = My.Resources.Resources.generica_TV
         Dim hasImage As Boolean = imageFolder IsNot Nothing
@@ -53,10 +57,12 @@ Public Class ctrArchivio_SolariFotovoltaici_Selezione
             nameList.Add(Me.AdvTree1.Nodes(i).Name)
         Next
         Me.AdvTree1.BeginUpdate()
+        inAggiornamento = True
         Me.AdvTree1.ClearAndDisposeAllNodes()
         Dim j As Integer
 
         For Each pannello In pPannelliSolariFotovoltaici
+            If txtCerca.Text <> "" AndAlso pannello.Nome.IndexOf(txtCerca.Text, StringComparison.OrdinalIgnoreCase) < 0 Then Continue For
 
             k = New DevComponents.AdvTree.Node
             j += 1
@@ -117,7 +123,12 @@ Public Class ctrArchivio_SolariFotovoltaici_Selezione
         ' 3 pixels per other column. For example, 752 - 17 - 260 - 3 * 6 = 457.
         Me.AdvTree1.Columns(0).Width.Absolute = Me.AdvTree1.Width - System.Windows.Forms.SystemInformation.VerticalScrollBarWidth - 260 - 3 * (Me.AdvTree1.Columns.Count - 1)
 
+        inAggiornamento = False
         Me.AdvTree1.EndUpdate()
+        Exit Sub
+Errore:
+        If inAggiornamento Then Me.AdvTree1.EndUpdate()
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
     End Sub
 
 
