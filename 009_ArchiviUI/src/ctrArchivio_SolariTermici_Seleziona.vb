@@ -34,7 +34,14 @@ Public Class ctrArchivio_SolariTermici_Seleziona
         ' the search box has text. Otherwise the earlier list is reused.
         If Not (pPannelliSolariTermici IsNot Nothing AndAlso pPannelliSolariTermici.Count <> 0) OrElse Me.txtCerca.Text <> "" Then
             pPannelliSolariTermici = New clCollezione_PannelliSolari
+            Err.Clear()
             pPannelliSolariTermici.readFromDBFastLite(Nothing, New Date(1970, 1, 1))
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+                Err.Clear()
+                pPannelliSolariTermici = Nothing
+                Exit Sub
+            End If
         End If
 
         Dim imgApparecchio As Bitmap = My.Resources.Resources.generica_TV
@@ -85,6 +92,7 @@ Public Class ctrArchivio_SolariTermici_Seleziona
         Me.AdvTree1.ClearAndDisposeAllNodes()
 
         For Each oPannello In pPannelliSolariTermici
+            If Me.txtCerca.Text <> "" AndAlso InStr(1, oPannello.Nome, Me.txtCerca.Text, CompareMethod.Text) = 0 AndAlso InStr(1, oPannello.Marca, Me.txtCerca.Text, CompareMethod.Text) = 0 Then Continue For
             NodoApparecchio = New Node
             idConstrutor = idConstrutor + 1
 
