@@ -71,6 +71,7 @@ Public Class ctrWizardImpianti_AriaCalda
             End If
 
             RaiseEvent nascondiSpot()
+            frmSeleziona.Dispose()
         Else
 
             ' Saves first, so the connections editor works on terminals and connections that match
@@ -129,6 +130,7 @@ Public Class ctrWizardImpianti_AriaCalda
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(frmGeneratore.id, cmbGeneratore)
         End If
+        frmGeneratore.Dispose()
         RaiseEvent nascondiSpot()
 
     End Sub
