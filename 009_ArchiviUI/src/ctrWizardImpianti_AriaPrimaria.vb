@@ -162,6 +162,7 @@ Public Class ctrWizardImpianti_AriaPrimaria
                 Registra()
 
             End If
+            fg.Dispose()
             RaiseEvent nascondiSpot()
 
         Else
@@ -266,7 +267,7 @@ Public Class ctrWizardImpianti_AriaPrimaria
         ' above zero.
         If cmbRipartisci.Enabled Then
             If cmbRipartisci.SelectedIndex = 1 Then
-                Dim a As Single = CType(txtVolume.Text, Single)
+                Dim a As Single = If(IsNumeric(txtVolume.Text), CType(txtVolume.Text, Single), 0)
                 If a <= 0 Then
                     messaggio = "Il volume di ripartizione della centrale non è corretto."
                     If avvisa Then Avverti(messaggio)
@@ -316,8 +317,8 @@ Public Class ctrWizardImpianti_AriaPrimaria
         generatoreDiCalore.installazione = cmbInstallazione.SelectedIndex
 
         ' Supply and return fan power both take the single value typed in the field.
-        generatoreDiCalore.welutamandata = CType(txtPotenzaVentilatore.Text, Single)
-        generatoreDiCalore.welutaripresa = CType(txtPotenzaVentilatore.Text, Single)
+        generatoreDiCalore.welutamandata = If(IsNumeric(txtPotenzaVentilatore.Text), CType(txtPotenzaVentilatore.Text, Single), 0)
+        generatoreDiCalore.welutaripresa = If(IsNumeric(txtPotenzaVentilatore.Text), CType(txtPotenzaVentilatore.Text, Single), 0)
         generatoreDiCalore.UTA = True
 
 
@@ -325,7 +326,7 @@ Public Class ctrWizardImpianti_AriaPrimaria
         generatoreDiCalore.wricircolo = 0
 
         generatoreDiCalore.ripartito = cmbRipartisci.SelectedIndex = 1
-        generatoreDiCalore.volServito = CType(txtVolume.Text, Single)
+        generatoreDiCalore.volServito = If(IsNumeric(txtVolume.Text), CType(txtVolume.Text, Single), 0)
 
         If generatoreDiCalore.Terminali Is Nothing Then generatoreDiCalore.Terminali = New clWizardImpianti_TerminaliDiGeneratore
 
