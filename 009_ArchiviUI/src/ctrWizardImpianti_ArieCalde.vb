@@ -41,6 +41,9 @@ Public Class ctrWizardImpianti_ArieCalde
     Private Sub MostraGeneratore(id As Integer)
         ' Any failing statement is skipped and the next one still runs.
         On Error Resume Next
+        If Me.CtrWizardImpianti_Caldaia1.Visible AndAlso Not Me.CtrWizardImpianti_Caldaia1.generatoreDiCalore Is Nothing Then
+            Me.CtrWizardImpianti_Caldaia1.Registra()
+        End If
         Me.CtrWizardImpianti_Caldaia1.impianto = Me.Impianto
         Me.CtrWizardImpianti_Caldaia1.generatoreDiCalore = Me.Impianto.generatori_AriaCalda(id)
         Me.CtrWizardImpianti_Caldaia1.new_load()
@@ -73,6 +76,7 @@ Public Class ctrWizardImpianti_ArieCalde
 
         Me.Impianto.generatori_AriaCalda.Add(New clWizardImpianti_Generatore)
         Me.Impianto.generatori_AriaCalda(Me.Impianto.generatori_AriaCalda.Count - 1).Nome = fn.Nome
+        fn.Dispose()
         Me.Impianto.generatori_AriaCalda(Me.Impianto.generatori_AriaCalda.Count - 1).Tipo = clWizardImpianti_Generatori.E_GENERATORI.AriaCalda
         Me.MostraGeneratore(Me.Impianto.generatori_AriaCalda.Count - 1)
     End Sub

@@ -25,6 +25,9 @@ Public Class ctrWizardImpianti_Biomasse
     Private Sub MostraGeneratore(id As Integer)
         ' A failing statement is skipped and the following ones still run.
         On Error Resume Next
+        If CtrWizardImpianti_Caldaia1.Visible AndAlso CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then
+            CtrWizardImpianti_Caldaia1.Registra()
+        End If
 
         CtrWizardImpianti_Caldaia1.impianto = Me.Impianto
         CtrWizardImpianti_Caldaia1.generatoreDiCalore = Me.Impianto.generatori_Biomassa.Item(id)

@@ -33,6 +33,9 @@ Public Class ctrWizardImpianti_Caldaie
     End Sub
     Private Sub MostraGeneratore(ByVal id As Integer)
         On Error Resume Next
+        If CtrWizardImpianti_Caldaia1.Visible AndAlso CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then
+            CtrWizardImpianti_Caldaia1.Registra()
+        End If
         ' The plant and the boiler must be set before new_load reads them.
         CtrWizardImpianti_Caldaia1.impianto = Impianto
         CtrWizardImpianti_Caldaia1.generatoreDiCalore = Impianto.generatori_Caldaie(id)

@@ -50,6 +50,9 @@ Public Class ctrWizardImpianti_Ibridi
         'scelta from carousel
 
         On Error Resume Next
+        If CtrWizardImpianti_Caldaia1.Visible AndAlso CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then
+            CtrWizardImpianti_Caldaia1.Registra()
+        End If
         CtrWizardImpianti_Caldaia1.impianto = Impianto
         CtrWizardImpianti_Caldaia1.generatoreDiCalore = Impianto.generatori_ibridi(id)
         CtrWizardImpianti_Caldaia1.new_load()
