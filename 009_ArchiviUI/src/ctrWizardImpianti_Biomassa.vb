@@ -101,6 +101,7 @@ Public Class ctrWizardImpianti_Biomassa
             Registra()
         End If
         RaiseEvent nascondiSpot()
+        ML.Dispose()
     End Sub
 
     Private Sub cmbTerminale_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
@@ -149,6 +150,7 @@ Public Class ctrWizardImpianti_Biomassa
                 Registra()
             End If
             RaiseEvent nascondiSpot()
+            fmlgen.Dispose()
         Else
             If Registra() = False Then Exit Sub
             RaiseEvent mostraSpot()
@@ -345,13 +347,14 @@ Public Class ctrWizardImpianti_Biomassa
         End If
         frase = ControllaServizi(cmbServizi.SelectedIndex)
         If frase <> "" Then
-            clWizardImpianti_Helper.Avverti(frase)
+            If avverti Then clWizardImpianti_Helper.Avverti(frase)
             Return False
         End If
 
 
         If cmbRipartisci.Enabled AndAlso cmbRipartisci.SelectedIndex = 1 Then
-            Dim volume As Single = txtVolume.Text
+            Dim volume As Single
+            Single.TryParse(txtVolume.Text, volume)
 
             If volume <= 0 Then
                 frase = "Il volume di ripartizione della centrale non è corretto."
@@ -404,21 +407,21 @@ Public Class ctrWizardImpianti_Biomassa
         generatoreDiCalore.termostatiche = chkValvole.Checked
         generatoreDiCalore.numTerminali = txtNumEmettitori.Value
         If txtPotenzaPompe.Enabled Then
-            generatoreDiCalore.wpompe = txtPotenzaPompe.Text
+            generatoreDiCalore.wpompe = leggiNumero(txtPotenzaPompe.Text)
         Else
             generatoreDiCalore.wpompe = 0
         End If
 
         generatoreDiCalore.ricircolo = cmbRicircolo.SelectedIndex = 1
         If generatoreDiCalore.ricircolo Then
-            generatoreDiCalore.wricircolo = txtRicircolo.Text
+            generatoreDiCalore.wricircolo = leggiNumero(txtRicircolo.Text)
         Else
             generatoreDiCalore.wricircolo = 0
         End If
 
         generatoreDiCalore.ripartito = cmbRipartisci.SelectedIndex = 1
         If generatoreDiCalore.ripartito Then
-            generatoreDiCalore.volServito = txtVolume.Text
+            generatoreDiCalore.volServito = leggiNumero(txtVolume.Text)
         Else
             generatoreDiCalore.volServito = 0
         End If
@@ -565,6 +568,12 @@ Public Class ctrWizardImpianti_Biomassa
 
     End Sub
 
+
+    Private Function leggiNumero(ByVal testo As String) As Double
+        Dim n As Double
+        Double.TryParse(testo, n)
+        Return n
+    End Function
 
     Private Sub EsponiAccumuli()
         Accumuli = leggiAccumuliDaDB(True)
