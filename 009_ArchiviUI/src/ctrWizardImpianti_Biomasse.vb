@@ -55,6 +55,7 @@ Public Class ctrWizardImpianti_Biomasse
         Impianto.generatori_Biomassa.Add(New clWizardImpianti_Generatore)
         ' New boilers are always appended, so Count - 1 is the one just added.
         Impianto.generatori_Biomassa.Item(Impianto.generatori_Biomassa.Count - 1).Nome = form.Nome
+        form.Dispose()
         Me.MostraGeneratore(Impianto.generatori_Biomassa.Count - 1)
     End Sub
 
