@@ -73,6 +73,7 @@ Public Class ctrWizardImpianti_Boiler
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(frm.id, cmbGeneratore)
         End If
+        frm.Dispose()
 
         RaiseEvent nascondiSpot()
 
@@ -106,6 +107,7 @@ Public Class ctrWizardImpianti_Boiler
                 If cmbGeneratore.SelectedIndex = -1 Then clWizardImpianti_Helper.Avverti("Il generatore che hai scelto non eroga ACS. Selezionane uno adatto")
                 Registra()
             End If
+            frm.Dispose()
             RaiseEvent nascondiSpot()
         Else
             ' Saves first so the units dialog works on the current selection. It stops when
