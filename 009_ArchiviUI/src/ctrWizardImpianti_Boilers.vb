@@ -90,6 +90,7 @@ Public Class ctrWizardImpianti_Boilers
 
         ' The new boiler was appended, so it sits at index Count - 1.
         Me.Impianto.generatori_Boiler(Me.Impianto.generatori_Boiler.Count - 1).Nome = formNome.Nome
+        formNome.Dispose()
 
         MostraGeneratore(Me.Impianto.generatori_Boiler.Count - 1)
 
