@@ -89,6 +89,7 @@ Public Class ctrWizardImpianti_Caldaia
             clWizardImpianti_Helper.trovaAccumuloInCombo(f.idSelezione, cmbAccumulo)
             Registra()
         End If
+        f.Dispose()
         RaiseEvent nascondiSpot()
     End Sub
 
@@ -139,6 +140,7 @@ Public Class ctrWizardImpianti_Caldaia
                 End If
                 Registra()
             End If
+            f.Dispose()
             RaiseEvent nascondiSpot()
         ElseIf sender Is btnTerm Then
             If Registra() Then
