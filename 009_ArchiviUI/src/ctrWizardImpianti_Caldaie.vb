@@ -75,6 +75,7 @@ Public Class ctrWizardImpianti_Caldaie
         q.Nome = "Caldaia " & (Me.Impianto.generatori_Caldaie.Count + 1).ToString
         Impianto.generatori_Caldaie.Add(New clWizardImpianti_Generatore)
         Impianto.generatori_Caldaie(Impianto.generatori_Caldaie.Count - 1).Nome = q.Nome
+        q.Dispose()
         MostraGeneratore(Impianto.generatori_Caldaie.Count - 1)
     End Sub
 
