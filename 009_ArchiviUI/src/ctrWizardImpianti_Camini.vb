@@ -67,6 +67,7 @@ Public Class ctrWizardImpianti_Camini
         Impianto.generatori_CaminoStufa.Add(New clWizardImpianti_Generatore)
         ' Count - 1 is the index of the item just added.
         Impianto.generatori_CaminoStufa.Item(Impianto.generatori_CaminoStufa.Count - 1).Nome = f.Nome
+        f.Dispose()
 
         MostraGeneratore(Impianto.generatori_CaminoStufa.Count - 1)
 
