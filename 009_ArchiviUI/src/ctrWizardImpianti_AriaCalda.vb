@@ -129,6 +129,7 @@ Public Class ctrWizardImpianti_AriaCalda
         If frmGeneratore.ShowDialog = DialogResult.OK Then
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(frmGeneratore.id, cmbGeneratore)
+            Registra()
         End If
         frmGeneratore.Dispose()
         RaiseEvent nascondiSpot()

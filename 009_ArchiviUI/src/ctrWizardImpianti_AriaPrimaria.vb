@@ -90,6 +90,7 @@ Public Class ctrWizardImpianti_AriaPrimaria
                     ' in the combo.
                     EsponiGeneratori()
                     trovaGeneratoreInCombo(fg.idGen, cmbGeneratore)
+                    Registra()
                 End If
             End Using
         Else
@@ -97,6 +98,7 @@ Public Class ctrWizardImpianti_AriaPrimaria
                 If fg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     EsponiGeneratori()
                     trovaGeneratoreInCombo(fg.idGen, cmbGeneratore)
+                    Registra()
                 End If
             End Using
         End If

@@ -263,6 +263,7 @@ Public Class ctrWizardImpianti_Biomassa
             If ML.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
                 trovaGeneratoreInCombo(ML.idGen, cmbGeneratore)
+                Registra()
             End If
         End Using
         RaiseEvent nascondiSpot()

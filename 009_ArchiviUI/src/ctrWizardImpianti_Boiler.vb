@@ -72,6 +72,7 @@ Public Class ctrWizardImpianti_Boiler
             ' before it is selected by id.
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(frm.id, cmbGeneratore)
+            Registra()
         End If
         frm.Dispose()
 

@@ -256,6 +256,7 @@ Public Class ctrWizardImpianti_Caldaia
             If fG.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Me.EsponiGeneratori()
                 clWizardImpianti_Helper.trovaGeneratoreInCombo(fG.idGen, cmbGeneratore)
+                Registra()
             End If
         End Using
         RaiseEvent nascondiSpot()

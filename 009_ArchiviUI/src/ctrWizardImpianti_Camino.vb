@@ -129,6 +129,7 @@ Public Class ctrWizardImpianti_Camino
         If CaminoSTUFA.ShowDialog() = DialogResult.OK Then
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(CaminoSTUFA.id, cmbGeneratore)
+            Registra()
         End If
         RaiseEvent nascondiSpot()
     End Sub

@@ -518,6 +518,7 @@ Public Class ctrWizardImpianti_Cogeneratore
             If (frmg.ShowDialog() = DialogResult.OK) Then
                 Me.EsponiGeneratori()
                 clWizardImpianti_Helper.trovaGeneratoreInCombo(frmg.idGen, Me.cmbGeneratore)
+                Me.Registra()
             End If
         End Using
         RaiseEvent nascondiSpot()

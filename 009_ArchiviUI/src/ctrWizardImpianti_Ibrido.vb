@@ -137,6 +137,7 @@ Public Class ctrWizardImpianti_Ibrido
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
                 trovaGeneratoreInCombo(frm.idGen, cmbCaldaia)
+                Registra()
             End If
         End Using
         RaiseEvent nascondiSpot()
@@ -163,6 +164,7 @@ Public Class ctrWizardImpianti_Ibrido
             If frm.ShowDialog = DialogResult.OK Then
                 EsponiGeneratori()
                 trovaGeneratoreInCombo(frm.idGen, cmbGeneratore)
+                Registra()
             End If
         End Using
         RaiseEvent nascondiSpot()
