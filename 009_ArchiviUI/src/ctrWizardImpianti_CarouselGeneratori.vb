@@ -36,7 +36,7 @@ Public Class ctrWizardImpianti_CarouselGeneratori
 
 
     Public Sub settaTestoNuovoElemento(testo As String)
-        Label1.Text = "Aggiungi"
+        Label1.Text = testo
     End Sub
 
 

@@ -8,7 +8,7 @@ Public Class ctrWizardImpianti_Cogeneratori
     Public Sub New()
         InitializeComponent()
         CtrWizardImpianti_Caldaia1.Visible = False
-        CtrWizardImpianti_CarouselGeneratori1.settaTestoNuovoElemento("Aggiungi una PDC geotermica")
+        CtrWizardImpianti_CarouselGeneratori1.settaTestoNuovoElemento("Aggiungi un cogeneratore")
     End Sub
 
 
