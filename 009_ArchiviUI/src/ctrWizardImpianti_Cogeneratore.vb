@@ -124,6 +124,7 @@ Public Class ctrWizardImpianti_Cogeneratore
                 End If
                 Me.Registra()
             End If
+            ag.Dispose()
             RaiseEvent nascondiSpot()
             Exit Sub
         End If
