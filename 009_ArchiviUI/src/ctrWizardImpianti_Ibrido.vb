@@ -93,12 +93,13 @@ Public Class ctrWizardImpianti_Ibrido
             trovaAccumuloInCombo(frmSelezioneAccumuli.idSelezione, cmbAccumulo)
             Registra()
         End If
+        frmSelezioneAccumuli.Dispose()
         RaiseEvent nascondiSpot()
 
     End Sub
 
     Private Sub btnScegliCaldaia_Click(sender As Object, e As EventArgs) Handles btnScegliCaldaia.Click
-        Me.ContextMenuStrip2.Show(Me.btnScegliGen.PointToScreen(New Point(0, Me.btnScegliGen.Height)))
+        Me.ContextMenuStrip2.Show(Me.btnScegliCaldaia.PointToScreen(New Point(0, Me.btnScegliCaldaia.Height)))
     End Sub
 
     ''' <summary>
@@ -115,6 +116,7 @@ Public Class ctrWizardImpianti_Ibrido
             trovaGeneratoreInCombo(frm.idSelezione, cmbCaldaia)
             Registra()
         End If
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -226,6 +228,7 @@ Public Class ctrWizardImpianti_Ibrido
                 End If
                 Me.Registra()
             End If
+            archivioGeneratori.Dispose()
 
 
             RaiseEvent nascondiSpot()
@@ -656,6 +659,12 @@ Public Class ctrWizardImpianti_Ibrido
                 PDCinBatteria = edificio.CENTRALIZZATO_ACS
             Case 2
                 PDCinBatteria = edificio.CENTRALIZZATO_ACS And edificio.CENTRALIZZATO_Riscaldamento
+            Case 3
+                PDCinBatteria = edificio.CENTRALIZZATO_Raffrescamento
+            Case 4
+                PDCinBatteria = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_Raffrescamento
+            Case 5
+                PDCinBatteria = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_Raffrescamento And edificio.CENTRALIZZATO_ACS
         End Select
         PDCinBatteria = PDCinBatteria And PdcSolA
         Me.txtPotenzaPompe.Enabled = PDCinBatteria
@@ -672,7 +681,7 @@ Public Class ctrWizardImpianti_Ibrido
         btnTerm.Enabled = cmbUI.Enabled AndAlso cmbTerminale.SelectedIndex >= 4
 
         ' Recirculation needs an ACS-related service index and centralised ACS.
-        cmbRicircolo.Enabled = cmbServizi.SelectedIndex >= 1 AndAlso edificio.CENTRALIZZATO_ACS
+        cmbRicircolo.Enabled = (cmbServizi.SelectedIndex = 1 OrElse cmbServizi.SelectedIndex = 2 OrElse cmbServizi.SelectedIndex = 5) AndAlso edificio.CENTRALIZZATO_ACS
         txtRicircolo.Enabled = cmbRicircolo.Enabled AndAlso cmbRicircolo.SelectedIndex > 0
 
         Select Case cmbServizi.SelectedIndex
@@ -682,6 +691,12 @@ Public Class ctrWizardImpianti_Ibrido
                 PDCinBatteria = edificio.CENTRALIZZATO_ACS
             Case 2
                 PDCinBatteria = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_ACS
+            Case 3
+                PDCinBatteria = edificio.CENTRALIZZATO_Raffrescamento
+            Case 4
+                PDCinBatteria = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_Raffrescamento
+            Case 5
+                PDCinBatteria = edificio.CENTRALIZZATO_Riscaldamento And edificio.CENTRALIZZATO_Raffrescamento And edificio.CENTRALIZZATO_ACS
         End Select
         PDCinBatteria = PDCinBatteria And PdcSolA
         cmbRipartisci.Enabled = PDCinBatteria

@@ -496,6 +496,9 @@ Public Class ctrWizardImpianti_PDCGeotermica
             Case clWizardImpianti_Generatore.E_SERVIZI.Riscaldamento : b = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case clWizardImpianti_Generatore.E_SERVIZI.ACS : b = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
             Case clWizardImpianti_Generatore.E_SERVIZI.ACS_Riscaldamento : b = (TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento)
+            Case clWizardImpianti_Generatore.E_SERVIZI.Raffrescamento : b = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+            Case clWizardImpianti_Generatore.E_SERVIZI.Risc_Raff : b = (TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento)
+            Case clWizardImpianti_Generatore.E_SERVIZI.Risc_ACS_Raff : b = (TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS)
         End Select
         b = b And a
         txtPotenzaPompe.Enabled = b
@@ -523,14 +526,17 @@ Public Class ctrWizardImpianti_PDCGeotermica
         btnUI.Enabled = cmbUI.Enabled AndAlso clWizardImpianti_Helper.MappaUI(cmbTACEN, cmbUI) > 0
         btnTerm.Enabled = cmbUI.Enabled AndAlso cmbTerminale.SelectedIndex >= 4
 
-        ' Recirculation needs a services index of 1 or more and ACS centralized in the building.
-        cmbRicircolo.Enabled = (cmbServizi.SelectedIndex >= 1 AndAlso TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS)
+        ' Recirculation needs a service with ACS (1, 2 or 5) and ACS centralized in the building.
+        cmbRicircolo.Enabled = ((cmbServizi.SelectedIndex = 1 OrElse cmbServizi.SelectedIndex = 2 OrElse cmbServizi.SelectedIndex = 5) AndAlso TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS)
         txtRicircolo.Enabled = cmbRicircolo.Enabled AndAlso cmbRicircolo.SelectedIndex > 0
 
         Select Case cmbServizi.SelectedIndex
             Case clWizardImpianti_Generatore.E_SERVIZI.Riscaldamento : b = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento
             Case clWizardImpianti_Generatore.E_SERVIZI.ACS : b = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS
             Case clWizardImpianti_Generatore.E_SERVIZI.ACS_Riscaldamento : b = (TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS)
+            Case clWizardImpianti_Generatore.E_SERVIZI.Raffrescamento : b = TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+            Case clWizardImpianti_Generatore.E_SERVIZI.Risc_Raff : b = (TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento)
+            Case clWizardImpianti_Generatore.E_SERVIZI.Risc_ACS_Raff : b = (TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS)
         End Select
         b = b And a
         cmbRipartisci.Enabled = b
