@@ -111,6 +111,7 @@ Public Class ctrWizardImpianti_PDC
 
         ' Nascondo lo spot che riproduce il filmato introduttivo per l'inserimento dei dati
         RaiseEvent nascondiSpot()
+        FormArchivioSeleziona.Dispose()
     End Sub
 
     Private Sub cmbConAccumulo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbConAccumulo.SelectedIndexChanged
@@ -226,6 +227,7 @@ Public Class ctrWizardImpianti_PDC
 
             ' Nascondo lo spot che riproduce il filmato introduttivo per l'inserimento dei dati
             RaiseEvent nascondiSpot()
+            FormArchivioSeleziona.Dispose()
 
         Else
             ' Registra has to succeed first so that Terminali exists and matches Connessioni. With
@@ -440,13 +442,13 @@ Public Class ctrWizardImpianti_PDC
         generatoreDiCalore.installazione = cmbInstallazione.SelectedIndex
         ' A disabled field stores 0, so stale text is not kept. The same rule applies to
         ' recirculation and volume below.
-        If txtPotenzaPompe.Enabled Then generatoreDiCalore.wpompe = txtPotenzaPompe.Text Else generatoreDiCalore.wpompe = 0
+        If txtPotenzaPompe.Enabled AndAlso IsNumeric(txtPotenzaPompe.Text) Then generatoreDiCalore.wpompe = txtPotenzaPompe.Text Else generatoreDiCalore.wpompe = 0
 
         generatoreDiCalore.ricircolo = cmbRicircolo.SelectedIndex = 1
         If generatoreDiCalore.ricircolo Then generatoreDiCalore.wricircolo = txtRicircolo.Text Else generatoreDiCalore.wricircolo = 0
 
         generatoreDiCalore.ripartito = cmbRipartisci.SelectedIndex = 1
-        If generatoreDiCalore.ripartito Then generatoreDiCalore.volServito = txtVolume.Text Else generatoreDiCalore.volServito = 0
+        If generatoreDiCalore.ripartito AndAlso IsNumeric(txtVolume.Text) Then generatoreDiCalore.volServito = txtVolume.Text Else generatoreDiCalore.volServito = 0
 
         ' True for the air type (index 1).
         generatoreDiCalore.diretto = cmbTipoGeneratore.SelectedIndex = 1
@@ -569,9 +571,8 @@ Public Class ctrWizardImpianti_PDC
         End If
 
         If cmbRipartisci.Enabled AndAlso cmbRipartisci.SelectedIndex = 1 Then
-            ' Converting the text to Single raises InvalidCastException on empty or non-numeric
-            ' text. No handler here catches it.
-            Dim vol As Single = txtVolume.Text
+            ' Empty or non-numeric text is read as 0, so it fails the check below.
+            Dim vol As Single = If(IsNumeric(txtVolume.Text), CSng(txtVolume.Text), 0)
             If vol <= 0 Then
                 err = "Il volume di ripartizione della centrale non è corretto."
                 If avverti Then clWizardImpianti_Helper.Avverti(err)

@@ -306,7 +306,7 @@ Public Class ctrWizardImpianti_PDCGeotermica
         generatoreDiCalore.installazione = cmbInstallazione.SelectedIndex
         ' A disabled field stores 0, so stale text from an earlier configuration is never saved.
         ' Ricircolo and volume below follow the same rule.
-        If txtPotenzaPompe.Enabled Then
+        If txtPotenzaPompe.Enabled AndAlso IsNumeric(txtPotenzaPompe.Text) Then
             generatoreDiCalore.wpompe = txtPotenzaPompe.Text
         Else
             generatoreDiCalore.wpompe = 0
@@ -320,7 +320,7 @@ Public Class ctrWizardImpianti_PDCGeotermica
         End If
 
         generatoreDiCalore.ripartito = cmbRipartisci.SelectedIndex = 1
-        If generatoreDiCalore.ripartito Then
+        If generatoreDiCalore.ripartito AndAlso IsNumeric(txtVolume.Text) Then
             generatoreDiCalore.volServito = txtVolume.Text
         Else
             generatoreDiCalore.volServito = 0
