@@ -80,6 +80,7 @@ Public Class ctrWizardImpianti_PDCGeotermica
             clWizardImpianti_Helper.trovaAccumuloInCombo(accumulo.idSelezione, cmbAccumulo)
             Registra()
         End If
+        accumulo.Dispose()
 
         RaiseEvent nascondiSpot()
     End Sub
@@ -129,6 +130,7 @@ Public Class ctrWizardImpianti_PDCGeotermica
                 Registra()
 
             End If
+            archivio.Dispose()
             RaiseEvent nascondiSpot()
         Else
             ' The connection editor works on the saved generator, so nothing opens if saving is
@@ -407,8 +409,9 @@ Public Class ctrWizardImpianti_PDCGeotermica
 
         If cmbRipartisci.Enabled Then
             If cmbRipartisci.SelectedIndex = 1 Then
-                ' The text is converted to Single, and a volume of zero or less is rejected.
-                Dim q As Single = txtVolume.Text
+                ' The text is converted to Single (0 if not a number), and a volume of zero or less is rejected.
+                Dim q As Single = 0
+                Single.TryParse(txtVolume.Text, q)
                 If q <= 0 Then
                     strCrono = "Il volume di ripartizione della centrale non è corretto."
                     If avverti Then clWizardImpianti_Helper.Avverti(strCrono)
