@@ -67,6 +67,10 @@ Public Class ctrWizardImpianti_PDCGeotermiche
         On Error Resume Next
 
 
+        ' The pump being edited is written back before the next one is loaded, so its edits are
+        ' kept.
+        If CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then CtrWizardImpianti_Caldaia1.Registra()
+
         CtrWizardImpianti_Caldaia1.impianto = Impianto
         CtrWizardImpianti_Caldaia1.generatoreDiCalore = Impianto.generatori_PDCGEO(id)
         CtrWizardImpianti_Caldaia1.new_load()
