@@ -76,6 +76,7 @@ Public Class ctrWizardImpianti_ScaldaAcquaGas
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(f.id, cmbGeneratore)
         End If
+        f.Dispose()
 
         RaiseEvent nascondiSpot()
 
@@ -123,6 +124,7 @@ Public Class ctrWizardImpianti_ScaldaAcquaGas
 
                 Call Registra()
             End If
+            f.Dispose()
 
             RaiseEvent nascondiSpot()
         Else
