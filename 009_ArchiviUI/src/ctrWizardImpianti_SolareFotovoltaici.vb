@@ -71,6 +71,7 @@ Public Class ctrWizardImpianti_SolareFotovoltaici
         Impianto.generatori_SolareFotovoltaico.Add(New clWizardImpianti_Generatore)
 
         Impianto.generatori_SolareFotovoltaico(Impianto.generatori_SolareFotovoltaico.Count - 1).nome = form.Nome
+        form.Dispose()
         MostraGeneratore(Impianto.generatori_SolareFotovoltaico.Count - 1)
 
     End Sub
