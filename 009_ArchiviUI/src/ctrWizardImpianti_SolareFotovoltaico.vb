@@ -90,6 +90,7 @@ Public Class ctrWizardImpianti_SolareFotovoltaico
             trovaPannello(Me.cmbGeneratore, f.idSelezione)
             Registra()
         End If
+        f.Dispose()
 
     End Sub
 
