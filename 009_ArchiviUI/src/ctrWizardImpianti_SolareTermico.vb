@@ -49,6 +49,7 @@ Public Class ctrWizardImpianti_SolareTermico
         ' mostraSpot and nascondiSpot are raised in pairs around the dialog. Because errors resume
         ' at the next line, nascondiSpot is still reached when a step fails.
         RaiseEvent nascondiSpot()
+        frmAccumuli.Dispose()
 
     End Sub
     Private Sub SymbolBox1_Click(sender As Object, e As EventArgs) Handles AggiungiToolStripMenuItem.Click, ModificaToolStripMenuItem.Click
@@ -65,6 +66,7 @@ Public Class ctrWizardImpianti_SolareTermico
             trovaPannello(cmbGeneratore, fp.idStruttura)
         End If
         RaiseEvent nascondiSpot()
+        fp.Dispose()
     End Sub
     Private Sub btnTrePuntini_Click(sender As Object, e As EventArgs) Handles btnScegliGen.Click
         ' Opens the menu just below the button: (0, Height) in button coordinates converted to
@@ -117,6 +119,7 @@ Public Class ctrWizardImpianti_SolareTermico
         ' by that filling do not write half-loaded values back into generatoreDiCalore.
         If pEsci Then Return False
         If cmbGeneratore.SelectedItem Is Nothing Then Return False
+        If cmbCentrale.SelectedItem Is Nothing OrElse cmbAccumulo.SelectedItem Is Nothing Then Return False
 
         If cmbCentrale.SelectedItem IsNot Nothing Then
             Dim temp As clWizardImpianti_Generatore = cmbCentrale.SelectedItem
@@ -140,9 +143,8 @@ Public Class ctrWizardImpianti_SolareTermico
         generatoreDiCalore.Descrizione = "Pannello solare termico"
         generatoreDiCalore.Servizi = cmbServizi.SelectedIndex
         generatoreDiCalore.numero = txtNumPannelli.Value
-        ' connessione is only the position in cmbCentrale, and new_load restores it by position.
-        ' Changing the order of the generator kinds in EsponiCentrali, or the filters in
-        ' RiempiComboCentrali, changes which centrale a saved index points to.
+        ' connessione is only the position in cmbCentrale; new_load selects the centrale by the
+        ' GUID saved below, so a change in the order of EsponiCentrali does not move it.
         generatoreDiCalore.connessione = cmbCentrale.SelectedIndex
         generatoreDiCalore.Azimuth = txtAzimuth.Value
         generatoreDiCalore.Inclinazione = txtInclinazione.Value
@@ -275,42 +277,9 @@ Public Class ctrWizardImpianti_SolareTermico
         Dim temp As String
         For i As Integer = 0 To cmbCentrale.Items.Count - 1
             temp = CType(cmbCentrale.Items.Item(i), clWizardImpianti_Generatore).GUID
-            If impianto.generatori_Caldaie.Count > 0 Then
-
-                If trovaCentrale(temp, impianto.generatori_Caldaie) Then
-                    cmbCentrale.SelectedIndex = i
-                    Exit For
-                End If
-            End If
-            If impianto.generatori_Biomassa.Count > 0 Then
-                If trovaCentrale(temp, impianto.generatori_Biomassa) Then
-                    cmbCentrale.SelectedIndex = i
-                    Exit For
-                End If
-            End If
-            If impianto.generatori_PDC.Count > 0 Then
-                If trovaCentrale(temp, impianto.generatori_PDC) Then
-                    cmbCentrale.SelectedIndex = i
-                    Exit For
-                End If
-            End If
-            If impianto.generatori_Teleriscaldamenti.Count > 0 Then
-                If trovaCentrale(temp, impianto.generatori_Teleriscaldamenti) Then
-                    cmbCentrale.SelectedIndex = i
-                    Exit For
-                End If
-            End If
-            If impianto.generatori_AriaPrimaria.Count > 0 Then
-                If trovaCentrale(temp, impianto.generatori_AriaPrimaria) Then
-                    cmbCentrale.SelectedIndex = i
-                    Exit For
-                End If
-            End If
-            If impianto.generatori_Cogeneratori.Count > 0 Then
-                If trovaCentrale(temp, impianto.generatori_Cogeneratori) Then
-                    cmbCentrale.SelectedIndex = i
-                    Exit For
-                End If
+            If temp = guid Then
+                cmbCentrale.SelectedIndex = i
+                Exit For
             End If
         Next
     End Sub
@@ -325,5 +294,6 @@ Public Class ctrWizardImpianti_SolareTermico
             Registra()
 
         End If
+        sel.Dispose()
     End Sub
 End Class
