@@ -151,6 +151,7 @@ Public Class ctrWizardImpianti_Split
                 End If
                 Registra()
             End If
+            frm.Dispose()
             RaiseEvent nascondiSpot()
 
         End If
@@ -294,14 +295,14 @@ Public Class ctrWizardImpianti_Split
     Private Function decodifica(cosa As Integer) As clWizardImpianti_Generatore.E_SERVIZI
         ' Values not listed fall back to H.
         Select Case cosa
-            Case 0
-                Return clWizardImpianti_Generatore.E_SERVIZI.H
-            Case 3
-                Return clWizardImpianti_Generatore.E_SERVIZI.W
-            Case 4
-                Return clWizardImpianti_Generatore.E_SERVIZI.HW
+            Case clWizardImpianti_Generatore.E_SERVIZI.H
+                Return 0
+            Case clWizardImpianti_Generatore.E_SERVIZI.C
+                Return 1
+            Case clWizardImpianti_Generatore.E_SERVIZI.HC
+                Return 2
         End Select
-        Return clWizardImpianti_Generatore.E_SERVIZI.H
+        Return 0
     End Function
 
 #End Region
