@@ -144,6 +144,7 @@ Public Class ctrWizardImpianti_PDC
 
                 ' Trovo e seleziono quel brucatore che stavo cercando e, a cui ho assegnato l'ID per parametro
                 clWizardImpianti_Helper.trovaGeneratoreInCombo(formArchivioPDC.idGen, cmbGeneratore)
+                Registra()
             End If
         End Using
 

@@ -222,6 +222,7 @@ Public Class ctrWizardImpianti_PDCGeotermica
             If newfrm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 EsponiGeneratori()
                 clWizardImpianti_Helper.trovaGeneratoreInCombo(newfrm.idGen, cmbGeneratore)
+                Registra()
             End If
         End Using
         RaiseEvent nascondiSpot()

@@ -75,6 +75,7 @@ Public Class ctrWizardImpianti_ScaldaAcquaGas
             ' reselected by id.
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(f.id, cmbGeneratore)
+            Registra()
         End If
         f.Dispose()
 

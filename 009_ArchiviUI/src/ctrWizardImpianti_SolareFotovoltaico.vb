@@ -63,6 +63,7 @@ Public Class ctrWizardImpianti_SolareFotovoltaico
             ' The list is refilled before searching so that a new or renamed panel can be found.
             EsponiPannelli()
             trovaPannello(Me.cmbGeneratore, f.idStruttura)
+            Registra()
 
         End If
 

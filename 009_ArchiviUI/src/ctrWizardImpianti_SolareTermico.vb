@@ -64,6 +64,7 @@ Public Class ctrWizardImpianti_SolareTermico
         If fp.ShowDialog() = DialogResult.OK Then
             EsponiPannelli()
             trovaPannello(cmbGeneratore, fp.idStruttura)
+            Registra()
         End If
         RaiseEvent nascondiSpot()
         fp.Dispose()

@@ -46,7 +46,7 @@ Public Class ctrWizardImpianti_Teleriscaldamento
             EsponiGeneratori()
             If Not TERMOLOG.Archivi.ClGlobal.edificio Is Nothing Then
                 If TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_ACS <> TERMOLOG.Archivi.ClGlobal.edificio.CENTRALIZZATO_Riscaldamento Then
-                    Me.cmbServizi.Items.Remove(CInt(qualeGeneratore.Biomassa))
+                    Me.cmbServizi.Items.RemoveAt(CInt(servizioBase.HC))
                 End If
             End If
             clWizardImpianti_Helper.sistemaTooltip(Me.ToolTip1, Me)
@@ -126,6 +126,7 @@ Public Class ctrWizardImpianti_Teleriscaldamento
                 End If
                 Registra()
             End If
+            sel.Dispose()
             RaiseEvent nascondiSpot()
             Exit Sub
 
@@ -186,7 +187,9 @@ Public Class ctrWizardImpianti_Teleriscaldamento
         If p.ShowDialog = DialogResult.OK Then
             EsponiGeneratori()
             clWizardImpianti_Helper.trovaGeneratoreInCombo(p.id, cmbGeneratore)
+            Registra()
         End If
+        p.Dispose()
         RaiseEvent nascondiSpot()
     End Sub
 

@@ -101,6 +101,7 @@ Public Class ctrWizardImpianti_Termoconvettore
             ' Reloading the combo drops its selection, so the generator is selected again by id.
             EsponiGeneratori()
             trovaGeneratoreInCombo(f.id, cmbGeneratore)
+            Registra()
         End If
         RaiseEvent nascondiSpot()
     End Sub

@@ -89,6 +89,7 @@ Public Class ctrWizardImpianti_TermoconvettoreElettrico
         If frmAG.ShowDialog = DialogResult.OK Then
             EsponiGeneratori()
             trovaGeneratoreInCombo(frmAG.id, cmbGeneratore)
+            Registra()
         End If
 
         RaiseEvent nascondiSpot()
