@@ -771,7 +771,7 @@ Public Class ctrWizardImpianti_Terminali
         For ic As Integer = E_COL_WT.CHKPANNELLI To E_COL_WT.SPAZIONE
             If Griglia.GetColHidden(ic) Then
                 For r7 As Integer = 1 To Griglia.RowCount
-                    If Griglia(r7, E_COL_WT.SPAZIOSX).Tag <> "" Then
+                    If Griglia(r7, E_COL_WT.UNITA).Tag <> "" Then
                         Griglia(r7, ic).CellValue = False
                     End If
                 Next
@@ -884,6 +884,7 @@ Public Class ctrWizardImpianti_Terminali
             'impianti TA possibile solo su singola Unità immobiliare
             If sceltaconnessione = 2 Then
                 commento = ": devi scegliere le zone di una sola unità immobiliare"
+                Return False
             End If
 
         End If
@@ -908,7 +909,7 @@ Public Class ctrWizardImpianti_Terminali
                     Return False
                 End If
             Case 2 ' wizard_ImpiantoEImmobili.SceltaConnessione.piUI
-                If nui <> 1 Then
+                If Not (nui > 1 OrElse nz > 1) Then
                     commento = ": hai scelto di connettere più di una unità o zona, ma hai connesso una sola unità immobiliare"
                 End If
                 ' Passes when more than one unit or more than one zone is ticked; for example, one
@@ -1088,7 +1089,7 @@ Public Class ctrWizardImpianti_Terminali
                 Dim seleziona As Boolean = CBool(IIf(sender Is LinkLabel1, True, False))
                 For i As Integer = 1 To Griglia.RowCount
                     z = ""
-                    If Griglia(i, E_COL_WT.UNITA).Tag.ToString <> "" Then
+                    If Griglia(i, E_COL_WT.UNITA).Tag IsNot Nothing AndAlso Griglia(i, E_COL_WT.UNITA).Tag.ToString <> "" Then
                         z = Griglia(i, E_COL_WT.UNITA).Tag.ToString
                     End If
                     If z <> "" Then
@@ -1118,7 +1119,7 @@ Public Class ctrWizardImpianti_Terminali
             Case sender Is LinkLabel3
                 For i As Integer = 1 To Griglia.RowCount
                     z = ""
-                    If Griglia(i, E_COL_WT.UNITA).Tag.ToString <> "" Then
+                    If Griglia(i, E_COL_WT.UNITA).Tag IsNot Nothing AndAlso Griglia(i, E_COL_WT.UNITA).Tag.ToString <> "" Then
                         z = Griglia(i, E_COL_WT.UNITA).Tag.ToString
                     End If
                     If z <> "" Then
@@ -1145,6 +1146,47 @@ Public Class ctrWizardImpianti_Terminali
                     End If
                 Next
         End Select
+        aggiornaIcone()
+    End Sub
+
+    ''' <summary>
+    ''' Redraws the zone icons of the visible check columns from CellValue, then the header flags
+    ''' and the counter of each building.
+    ''' </summary>
+    Private Sub aggiornaIcone()
+        Dim colonne() As Integer = {E_COL_WT.CHKPANNELLI, E_COL_WT.CHKVENTIL, E_COL_WT.CHKRADIATORI, E_COL_WT.CHKTERMO, E_COL_WT.CHKCONNESSO}
+        For Each c As Integer In colonne
+            If Griglia.GetColHidden(c) Then Continue For
+            For r As Integer = 1 To Griglia.RowCount
+                If Griglia(r, E_COL_WT.UNITA).Tag Is Nothing OrElse Griglia(r, E_COL_WT.UNITA).Tag.ToString = "" Then Continue For
+                If CBool(Griglia(r, c).CellValue) Then
+                    Griglia(r, c).ImageIndex = 0
+                Else
+                    Griglia(r, c).ImageIndex = 1
+                End If
+            Next
+        Next
+        For h As Integer = 1 To Griglia.RowCount
+            If Griglia(h, E_COL_WT.SPAZIONE).Tag Is Nothing OrElse Griglia(h, E_COL_WT.SPAZIONE).Tag.ToString = "" Then Continue For
+            For Each c As Integer In colonne
+                If Griglia.GetColHidden(c) Then Continue For
+                Dim tutti As Boolean = True
+                For r As Integer = 1 To Griglia.RowCount
+                    If Griglia(r, E_COL_WT.SPAZIODX).Tag Is Nothing OrElse Griglia(r, E_COL_WT.SPAZIODX).Tag.ToString <> Griglia(h, E_COL_WT.SPAZIONE).Tag.ToString Then Continue For
+                    If Not CBool(Griglia(r, c).CellValue) Then
+                        tutti = False
+                        Exit For
+                    End If
+                Next
+                Griglia(h, c).Tag = tutti
+                If tutti Then
+                    Griglia(h, c).ImageIndex = 0
+                Else
+                    Griglia(h, c).ImageIndex = 2
+                End If
+            Next
+            aggiornaContatore(h)
+        Next
     End Sub
 
     ''' <summary>
