@@ -103,6 +103,7 @@ Public Class ctrWizardImpianti_Termoconvettore
             trovaGeneratoreInCombo(f.id, cmbGeneratore)
             Registra()
         End If
+        f.Dispose()
         RaiseEvent nascondiSpot()
     End Sub
 
@@ -144,6 +145,7 @@ Public Class ctrWizardImpianti_Termoconvettore
 
 
             End If
+            prof.Dispose()
             RaiseEvent nascondiSpot()
         Else
 
