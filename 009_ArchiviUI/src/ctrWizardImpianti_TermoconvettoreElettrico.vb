@@ -91,6 +91,7 @@ Public Class ctrWizardImpianti_TermoconvettoreElettrico
             trovaGeneratoreInCombo(frmAG.id, cmbGeneratore)
             Registra()
         End If
+        frmAG.Dispose()
 
         RaiseEvent nascondiSpot()
 
@@ -133,6 +134,7 @@ Public Class ctrWizardImpianti_TermoconvettoreElettrico
                 Registra()
 
             End If
+            frmAG.Dispose()
 
             RaiseEvent nascondiSpot()
 
