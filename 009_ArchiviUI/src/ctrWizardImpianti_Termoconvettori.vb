@@ -72,6 +72,7 @@ Public Class ctrWizardImpianti_Termoconvettori
         Impianto.generatori_termoconvettori.Add(New clWizardImpianti_Generatore)
         ' The entry just added is always the last one, at index Count - 1.
         Impianto.generatori_termoconvettori(Impianto.generatori_termoconvettori.Count - 1).Nome = fn.Nome
+        fn.Dispose()
 
 
         MostraGeneratore(Impianto.generatori_termoconvettori.Count - 1)
