@@ -1,7 +1,8 @@
-' Stand-in for DevComponents.Editors.DoubleInput: a text box holding a Double; Value reads/writes the text (DisplayFormat), kept at least MinValue.
+' Stand-in for DevComponents.Editors.DoubleInput: a text box holding a Double; Value reads/writes the text (DisplayFormat), kept at least MinValue; the designers' BeginInit/EndInit do nothing.
 Namespace DevComponents.Editors
     Public Class DoubleInput
         Inherits System.Windows.Forms.TextBox
+        Implements System.ComponentModel.ISupportInitialize
 
         Public ReadOnly Property BackgroundStyle As New DevComponents.DotNetBar.ElementStyle
         Public ReadOnly Property ButtonFreeText As New DevComponents.DotNetBar.Controls.InputButtonSettings(Me, New System.Windows.Forms.Button)
@@ -24,5 +25,10 @@ Namespace DevComponents.Editors
                 Text = Math.Max(value, MinValue).ToString(DisplayFormat)
             End Set
         End Property
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+        End Sub
     End Class
 End Namespace
