@@ -150,6 +150,10 @@ Public Class ctrWizardImpianti_TermoconvettoriElettrici
 
         Dim g As clWizardImpianti_Generatore
 
+        If CtrWizardImpianti_Caldaia1.generatoreDiCalore IsNot Nothing Then
+            CtrWizardImpianti_Caldaia1.Registra()
+        End If
+
         ' The clone gets its own GUID so the copy does not share identity with the original, e.g.
         ' "Termoconvettore 2 (1)".
         g = CType(Impianto.generatori_radiatioriEl(id).Clone, clWizardImpianti_Generatore)
