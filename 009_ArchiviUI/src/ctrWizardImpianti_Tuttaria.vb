@@ -123,16 +123,19 @@ Public Class ctrWizardImpianti_Tuttaria
                 If Me_gen.ShowDialog = DialogResult.OK Then
                     EsponiGeneratori()
                     trovaGeneratoreInCombo(Me_gen.idGen, cmbGeneratore)
+                    Registra()
                 End If
             End Using
 
         ElseIf cmbTipoGeneratore.SelectedIndex = 2 Then
 
-            Dim gen As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.ariacalda, id)
-            If gen.ShowDialog = DialogResult.OK Then
-                EsponiGeneratori()
-                trovaGeneratoreInCombo(gen.id, cmbGeneratore)
-            End If
+            Using gen As New frmArchivio_Generatore(frmArchivio_Generatore.TIPO_GENERATORE.ariacalda, id)
+                If gen.ShowDialog = DialogResult.OK Then
+                    EsponiGeneratori()
+                    trovaGeneratoreInCombo(gen.id, cmbGeneratore)
+                    Registra()
+                End If
+            End Using
 
         Else
 
@@ -142,6 +145,7 @@ Public Class ctrWizardImpianti_Tuttaria
                 If PdC.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     EsponiGeneratori()
                     trovaGeneratoreInCombo(PdC.idGen, cmbGeneratore)
+                    Registra()
                 End If
             End Using
 
@@ -204,6 +208,7 @@ Public Class ctrWizardImpianti_Tuttaria
                 End If
                 Registra()
             End If
+            frmSelez.Dispose()
 
             RaiseEvent nascondiSpot()
         Else
@@ -332,7 +337,8 @@ Public Class ctrWizardImpianti_Tuttaria
             ' The volume is only required when splitting is both available and set to Sì.
             If cmbRipartisci.Enabled Then
                 If cmbRipartisci.SelectedIndex = 1 Then
-                    Dim vol As Single = CType(txtVolume.Text, Single)
+                    Dim vol As Single
+                    Single.TryParse(txtVolume.Text, vol)
                     If vol <= 0 Then
                         msg = "Il volume di ripartizione della centrale non è corretto."
                         If avvisa Then Avverti(msg)
@@ -387,8 +393,10 @@ Public Class ctrWizardImpianti_Tuttaria
 
         generatoreDiCalore.installazione = cmbInstallazione.SelectedIndex
         ' Supply and return fan power both take the single field's value.
-        generatoreDiCalore.welutamandata = CSng(txtPotenzaVentilatore.Text)
-        generatoreDiCalore.welutaripresa = CSng(txtPotenzaVentilatore.Text)
+        Dim potVentilatore As Single
+        Single.TryParse(txtPotenzaVentilatore.Text, potVentilatore)
+        generatoreDiCalore.welutamandata = potVentilatore
+        generatoreDiCalore.welutaripresa = potVentilatore
 
 
         generatoreDiCalore.UTA = CBool(cmbUTA.SelectedIndex = 1)
@@ -397,7 +405,9 @@ Public Class ctrWizardImpianti_Tuttaria
         ' When splitting is off, volServito is stored as 0 regardless of the text box.
         generatoreDiCalore.ripartito = CBool(cmbRipartisci.SelectedIndex = 1)
         If generatoreDiCalore.ripartito Then
-            generatoreDiCalore.volServito = CSng(txtVolume.Text)
+            Dim volServito As Single
+            Single.TryParse(txtVolume.Text, volServito)
+            generatoreDiCalore.volServito = volServito
         Else
             generatoreDiCalore.volServito = 0
         End If
