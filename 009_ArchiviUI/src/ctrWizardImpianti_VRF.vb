@@ -82,6 +82,7 @@ Public Class ctrWizardImpianti_VRF
                 End If
                 Registra()
             End If
+            frm.Dispose()
             RaiseEvent nascondiSpot()
             Exit Sub
         End If
