@@ -113,6 +113,7 @@ Public Class ctrWizardImpianti_VRFs
             CtrWizardImpianti_Caldaia1.generatoreDiCalore = clone
             CtrWizardImpianti_Caldaia1.new_load()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub CtrWizardImpianti_CarouselGeneratori1_EditingComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtrWizardImpianti_CarouselGeneratori1.EditingComplete
