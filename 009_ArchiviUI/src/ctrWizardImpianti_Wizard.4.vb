@@ -138,6 +138,7 @@ Partial Public Class ctrWizardImpianti_Wizard
         Dim selectedPageBrush As SolidBrush = New SolidBrush(Color.FromArgb(113, 202, 117))
         ' Same green as the selected-tab marks, 69 px wide and the full panel height.
         e.Graphics.FillRectangle(selectedPageBrush, New Rectangle(0, 0, 69, PanelTabSopra.Height))
+        selectedPageBrush.Dispose()
 
     End Sub
     Sub SoloPDC()
