@@ -9,6 +9,9 @@ Partial Class ctrWizardPulsanteSimbolo
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing AndAlso FileSystemWatcher1 IsNot Nothing Then
+                FileSystemWatcher1.Dispose()
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try
