@@ -141,9 +141,10 @@ Public Class frmArchivio_Generatore
         End Select
     End Sub
     Private Sub Me_MouseDown(sender As Object, e As MouseEventArgs) Handles Panel2.MouseDown, Me.MouseDown
-        ' Stores the negated click point. MouseMove adds it to the screen cursor position. For
+        ' Stores the form location relative to the cursor, so a press on Panel2 (at 12, 12) and
+        ' one on the form move it alike. MouseMove adds it to the screen cursor position. For
         ' example, a click at (40, 10) with the cursor at (500, 300) moves the form to (460, 290).
-        mouseOffset = New Point(-e.X, -e.Y)
+        mouseOffset = New Point(Me.Left - Control.MousePosition.X, Me.Top - Control.MousePosition.Y)
     End Sub
     Private Sub Me_MouseMove(sender As Object, e As MouseEventArgs) Handles Panel2.MouseMove, Me.MouseMove
         If e.Button = MouseButtons.Left Then
@@ -162,9 +163,10 @@ Public Class frmArchivio_Generatore
         Dim frm As New frmArchivio_Generatore(cosa, 0)
 
         If frm.ShowDialog = DialogResult.OK Then
-            Return frm.id <> 0
+            Nuovo = frm.id <> 0
         Else
-            Return False
+            Nuovo = False
         End If
+        frm.Dispose()
     End Function
 End Class
