@@ -198,7 +198,7 @@ Partial Public Class frmSingoloGeneratore
         ' The heat-carrier fluid is always saved as water.
         ele.Fluido = Generatore.E_FLUIDO.ACQUA
         ele.Funzionamento = cmbFunzionamento.SelectedIndex
-        If cmbSistemaGenerazione.SelectedIndex = 0 Then
+        If cmbSistemaGenerazione.SelectedIndex = 0 Or cmbSistemaGenerazione.SelectedIndex = 1 Then
             ele.Tipologia = cmbTipologia.SelectedIndex
         Else
             ele.Tipologia = cmbTipoBiomassa2.SelectedIndex
@@ -317,14 +317,18 @@ Partial Public Class frmSingoloGeneratore
         ele.Protetto = False
         ele.Visibile = True
 
-        ' An existing record keeps its stored GUID, and its code is saved with a prefix. For
-        ' example, a stored code of 123 is written as Gene_123.
+        ' An existing record keeps its stored GUID, and its code is saved with a prefix once. For
+        ' example, a stored code of 123 is written as Gene_123, and Gene_123 stays as it is.
         If pID > 0 Then
             Dim EleR As New Elementi.Generatore
             EleR.RetrieveFromId(pNomeDB, pID)
             If EleR.GUID <> "" Then
                 ele.GUID = EleR.GUID
-                ele.Codice = "Gene_" & EleR.Codice
+                If EleR.Codice.StartsWith("Gene_") Then
+                    ele.Codice = EleR.Codice
+                Else
+                    ele.Codice = "Gene_" & EleR.Codice
+                End If
             End If
         End If
 
