@@ -82,7 +82,7 @@ Partial Class frmWizardFinestre
         Me.CtrWizard_Archetipo3.Location = New System.Drawing.Point(6, 125)
         Me.CtrWizard_Archetipo3.Name = "CtrWizard_Archetipo3"
         Me.CtrWizard_Archetipo3.Size = New System.Drawing.Size(353, 113)
-        Me.CtrWizard_Archetipo3.SottoTitolo = "Parete su pavimento contro terreno"
+        Me.CtrWizard_Archetipo3.SottoTitolo = "Finestra con tre ante apribili"
         Me.CtrWizard_Archetipo3.TabIndex = 2
         Me.CtrWizard_Archetipo3.Titolo = "FINESTRA A TRE ANTE"
         Me.CtrWizard_Archetipo3.Tooltip = ""
@@ -95,7 +95,7 @@ Partial Class frmWizardFinestre
         Me.CtrWizard_Archetipo4.Location = New System.Drawing.Point(365, 125)
         Me.CtrWizard_Archetipo4.Name = "CtrWizard_Archetipo4"
         Me.CtrWizard_Archetipo4.Size = New System.Drawing.Size(353, 113)
-        Me.CtrWizard_Archetipo4.SottoTitolo = "Parete su pavimento contro terreno"
+        Me.CtrWizard_Archetipo4.SottoTitolo = "Finestra con quattro ante apribili"
         Me.CtrWizard_Archetipo4.TabIndex = 3
         Me.CtrWizard_Archetipo4.Titolo = "FINESTRA A QUATTRO ANTE"
         Me.CtrWizard_Archetipo4.Tooltip = ""
@@ -108,7 +108,7 @@ Partial Class frmWizardFinestre
         Me.CtrWizard_Archetipo5.Location = New System.Drawing.Point(6, 244)
         Me.CtrWizard_Archetipo5.Name = "CtrWizard_Archetipo5"
         Me.CtrWizard_Archetipo5.Size = New System.Drawing.Size(353, 113)
-        Me.CtrWizard_Archetipo5.SottoTitolo = "Parete su pavimento contro terreno"
+        Me.CtrWizard_Archetipo5.SottoTitolo = "Porta finestra apribile fino al pavimento"
         Me.CtrWizard_Archetipo5.TabIndex = 4
         Me.CtrWizard_Archetipo5.Titolo = "PORTA FINESTRA"
         Me.CtrWizard_Archetipo5.Tooltip = ""
@@ -121,7 +121,7 @@ Partial Class frmWizardFinestre
         Me.CtrWizard_Archetipo6.Location = New System.Drawing.Point(365, 244)
         Me.CtrWizard_Archetipo6.Name = "CtrWizard_Archetipo6"
         Me.CtrWizard_Archetipo6.Size = New System.Drawing.Size(353, 113)
-        Me.CtrWizard_Archetipo6.SottoTitolo = "Parete su pavimento contro terreno"
+        Me.CtrWizard_Archetipo6.SottoTitolo = "Finestra inserita nella copertura"
         Me.CtrWizard_Archetipo6.TabIndex = 5
         Me.CtrWizard_Archetipo6.Titolo = "LUCERNARIO"
         Me.CtrWizard_Archetipo6.Tooltip = ""
