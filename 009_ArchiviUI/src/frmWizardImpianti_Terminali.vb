@@ -58,6 +58,8 @@ Public Class frmWizardImpianti_Terminali
 
     Private Sub Cancel_Button_Paint(sender As Object, e As PaintEventArgs) Handles Cancel_Button.Paint
         ' Width - 1 and Height - 1 keep the right and bottom edges inside the button.
-        e.Graphics.DrawRectangle(New Pen(Color.FromArgb(CType(CType(159, Byte), Integer), CType(CType(159, Byte), Integer), CType(CType(159, Byte), Integer))), 0, 0, Cancel_Button.Width - 1, Cancel_Button.Height - 1)
+        Using p As New Pen(Color.FromArgb(CType(CType(159, Byte), Integer), CType(CType(159, Byte), Integer), CType(CType(159, Byte), Integer)))
+            e.Graphics.DrawRectangle(p, 0, 0, Cancel_Button.Width - 1, Cancel_Button.Height - 1)
+        End Using
     End Sub
 End Class
