@@ -77,9 +77,9 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
         'TuttoAria
         If Impianto.generatori_Scelte.Contains(E_GENERATORI.Tuttaria) Then
-            ' uiC is reset to Nothing only here, once per generator type and not once per
-            ' generator. A whole-building generator that follows a per-unit generator in the same
-            ' list therefore receives the uiC left by the last unit visited.
+            ' uiC is reset to Nothing here, once per generator type, and again before the unit
+            ' loop of each generator, so a whole-building generator never receives the uiC left
+            ' by the last unit visited.
             uiC = Nothing
             indice_Centrale = 0
             ' Every air-based type sets this to False, which records that the building has a
@@ -94,9 +94,10 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
                 ' When the connection is not CENTRALE_IDENTICA, the range is -1 to -1. The body
-                ' then runs once with uiC unchanged, which builds one plant for the whole
+                ' then runs once with uiC set to Nothing, which builds one plant for the whole
                 ' building. With CENTRALE_IDENTICA it runs once per housing unit, and a unit is
                 ' skipped when the generator is not connected to its zones.
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -143,6 +144,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -192,6 +194,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -222,6 +225,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -256,6 +260,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -292,6 +297,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -324,6 +330,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -356,6 +363,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -389,6 +397,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -426,6 +435,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -479,6 +489,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -519,6 +530,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -533,6 +545,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     Else
 
                         'Creazione circuito C
+                        boolProduzioneACS = 0
                         If gen.ServeC AndAlso CreaCircuitoIdronicoC(gen, boolProduzioneACS, uiC) Then CreaCentraleC(gen, indice_Centrale, uiC, False)
                     End If
                 Next
@@ -550,6 +563,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -596,6 +610,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -621,6 +636,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -651,6 +667,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -678,6 +695,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -704,6 +722,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -739,6 +758,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
@@ -807,6 +827,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                     idxUIsTemp = 0
                     idxUIsFine = ClGlobal.edificio.UnitàImmobiliari.Count - 1
                 End If
+                uiC = Nothing
                 For indice_ui = idxUIsTemp To idxUIsFine
                     If Not indice_ui < 0 Then
                         uiC = ClGlobal.edificio.UnitàImmobiliari(indice_ui)
