@@ -346,7 +346,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                         If .GUID_SI = ct.GUID_SI_H Then
                             volZoneServite += ZoneRiscaldate(i).VolumeLordo
                             listaZoneSoddisfatte.Add(ZoneRiscaldate(i).GUID)
-                            Continue For
+                            Exit For
                         End If
                     End If
                 End With
@@ -379,7 +379,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                         If .GUID_SI = ct.GUID_SI_C Then
                             listaZoneSoddisfatte.Add(ZoneRiscaldate(i).GUID)
                             volZoneServite += ZoneRiscaldate(i).VolumeLordo
-                            Continue For
+                            Exit For
                         End If
                     End If
                 End With
