@@ -471,7 +471,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
 
             If gen.idBackup > 0 Then
 
-                CentraleH_HW_AggiungiGeneratoreBackup(gen, nGeneratore, i, GUIDCT, DizionarioGUIDRevIdro, dizioTemp)
+                nGeneratore = CentraleH_HW_AggiungiGeneratoreBackup(gen, nGeneratore, i, GUIDCT, DizionarioGUIDRevIdro, dizioTemp)
 
             End If
 

@@ -141,7 +141,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                                                           dizioAccumuli,
                                                           dizioXMLGen)
             If gen.idBackup > 0 Then
-                CentraleH_HW_AggiungiGeneratoreBackup(gen, nGeneratore, h, GUIDCT,
+                nGeneratore = CentraleH_HW_AggiungiGeneratoreBackup(gen, nGeneratore, h, GUIDCT,
                                                       DizionarioGUIDRevIdro,
                                                       dizioTemp)
             End If
