@@ -105,7 +105,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim tr_tubi As Single = 12
 
         For Each zr In ZoneRiscaldate
-            presenzaRaffresc = zr.boolRaffrescamentoPresente AndAlso gen.Terminali.TryGetTerminale(zr.GUID, t)
+            t = Nothing
+            presenzaRaffresc = gen.Terminali.TryGetTerminale(zr.GUID, t) AndAlso zr.boolRaffrescamentoPresente
             ' Zones of another unit still get branches, but inactive ones.
             If Not ui Is Nothing Then
                 If zr.GUID_UI <> ui.GUID Then presenzaRaffresc = False
@@ -286,7 +287,8 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
         Dim portata As Single
         For Each zr In ZoneRiscaldate
 
-            presenzaRaffresc = zr.boolRaffrescamentoPresente AndAlso gen.Terminali.TryGetTerminale(zr.GUID, t)
+            t = Nothing
+            presenzaRaffresc = gen.Terminali.TryGetTerminale(zr.GUID, t) AndAlso zr.boolRaffrescamentoPresente
             ' Zones with no terminal get no air branch at all.
             If t Is Nothing Then Continue For
 
