@@ -169,18 +169,10 @@ Namespace TERMOLOG.CanneFumarie
 
                     Case "Condensazione".ToUpper
                         ' Only the first generator is reported, even if the project holds more.
-                        If ilProgettoCanna.Generatori.Item(0).Condensazione Then
-                            unCampo.Text = "SI"
-                        Else
-                            unCampo.Text = "NO"
-                        End If
+                        unCampo.Text = If(ilProgettoCanna.Generatori.Item(0).Condensazione, "SI", "NO")
 
                     Case "Modulante".ToUpper
-                        If ilProgettoCanna.Generatori.Item(0).Modulazione = GeneratoreCanne.E_MODULAZIONE.Modulante Then
-                            unCampo.Text = "SI"
-                        Else
-                            unCampo.Text = "NO"
-                        End If
+                        unCampo.Text = If(ilProgettoCanna.Generatori.Item(0).Modulazione = GeneratoreCanne.E_MODULAZIONE.Modulante, "SI", "NO")
 
                     Case "Marca".ToUpper
                         unCampo.Text = ilProgettoCanna.Generatori.Item(0).Anagrafica.Marca
