@@ -260,11 +260,11 @@ Namespace TERMOLOG.CanneFumarie
             Me.Add(m)
 
 
-            m = New clMaterialeProspettoB5B6("PVDF (polifluoruro di vinilidene): Me.Add(m)", 1800, 0.96, 20, 0.19)
+            m = New clMaterialeProspettoB5B6("PVDF (polifluoruro di vinilidene)", 1800, 0.96, 20, 0.19)
             Me.Add(m)
 
 
-            m = New clMaterialeProspettoB5B6("PP (polipropilene): Me.Add(m)", 900, 1.7, 0, 0.22)
+            m = New clMaterialeProspettoB5B6("PP (polipropilene)", 900, 1.7, 0, 0.22)
             Me.Add(m)
 
 
