@@ -439,7 +439,7 @@ Public Class RelazioneCamino_PerStampa
                     riga = riga + 1
 
 
-                    Call StampaGenerica.ScriviCella_TabelleVariabili(o, oTable, riga, 3, Format(_risultati(3).Tiob, "0.0"))
+                    Call StampaGenerica.ScriviCella_TabelleVariabili(o, oTable, riga, 3, Format(_risultati(1).Tiob, "0.0"))
                     Call StampaGenerica.ScriviCella_TabelleVariabili(o, oTable, riga, 4, Format(_risultati(3).Tiob, "0.0"))
                     riga = riga + 1
 
