@@ -87,8 +87,10 @@ Public Class UcRicercaCanale
     Protected Overrides Sub RicercaItem(ByRef itemsCollection As ListView.ListViewItemCollection, Optional ByVal campoRicerca As String = "", Optional ByVal mostraPreferiti As Boolean = False, Optional ByVal ordineIndex As Integer = -1)
         ListRicerca.ShowGroups = False
         ListRicerca.Groups.Clear()
-        Dim ordine As String = IIf(ordineIndex = 0, "Marca", "Modello")
+        Dim ordine As String = IIf(ordineIndex = 0, "produttore", "modello")
         Dim dtCanali As DataTable = DACanaleFumo.GetCanaliFumiRicerca(nomeDb, campoRicerca, True)
+        dtCanali.DefaultView.Sort = ordine
+        dtCanali = dtCanali.DefaultView.ToTable()
         Dim item As ListViewItem
         For Each row As DataRow In dtCanali.Rows
             ' A row that fails conversion, such as a null field, is logged and skipped, and the
