@@ -196,7 +196,7 @@ Public Class cl_calcola
 
     Public Function PD2() As Double
         ' Cimento et al. 1985, formula 1
-        Return Math.Exp(23.6448 - 4077.9 / (tp() - 36.48))
+        Return Math.Exp(23.6448 - 4077.9 / (tp() + 273.15 - 36.48))
 
     End Function
 
@@ -507,8 +507,9 @@ Public Class cl_calcola
             risultati.TG = 0
             Return 273.15
         Else
+            Dim valoreTsp As Double = Tsp()
             risultati.TG = risultati.Tp
-            Return Tsp()
+            Return valoreTsp
         End If
 
     End Function
