@@ -209,7 +209,7 @@ Public Class ctrAlbero
                 Dim nFumo As New Node
                 nFumo.Text = "FUMI"
                 nFumo.Tag = E_LIVELLO.FUMI
-                nFumo.Name = canna.CanaleFumo.GUID
+                nFumo.Name = "FUMI|" & canna.CanaleFumo.GUID
                 nFumo.DragDropEnabled = False
                 nFumo.Expanded = True
                 nFumo.Image = My.Resources.fumo_16
@@ -258,7 +258,7 @@ Public Class ctrAlbero
                     Dim nFumo As New Node
                     nFumo.Text = canna.CanaleFumo.Nome
                     nFumo.Tag = E_LIVELLO.FUMI
-                    nFumo.Name = canna.CanaleFumo.GUID
+                    nFumo.Name = "FUMI|" & canna.CanaleFumo.GUID
                     nFumo.DragDropEnabled = False
                     nFumo.Expanded = True
                     nFumo.Image = My.Resources.Resources.generatori_16
@@ -297,7 +297,7 @@ Public Class ctrAlbero
                     Dim nFumo As New Node
                     nFumo.Text = canna.CanaleFumo.Nome
                     nFumo.Tag = E_LIVELLO.FUMI
-                    nFumo.Name = canna.CanaleFumo.GUID
+                    nFumo.Name = "FUMI|" & canna.CanaleFumo.GUID
                     nFumo.DragDropEnabled = False
                     nFumo.Expanded = True
                     nFumo.Image = My.Resources.Resources.generatori_16
@@ -338,7 +338,7 @@ Public Class ctrAlbero
                     nodo.Style = New DevComponents.DotNetBar.ElementStyle()
                     nodo.Style.BackColor = Color.Yellow
                     nodo.StyleSelected = New DevComponents.DotNetBar.ElementStyle()
-                    nodo.Style.BackColor = Color.Yellow
+                    nodo.StyleSelected.BackColor = Color.Yellow
                     ' Only the first match in depth-first order is selected. Later matches are
                     ' highlighted but not selected.
                     If Not tNodeTrovato Then
@@ -352,7 +352,7 @@ Public Class ctrAlbero
                             nodo1.Style = New DevComponents.DotNetBar.ElementStyle()
                             nodo1.Style.BackColor = Color.Yellow
                             nodo1.StyleSelected = New DevComponents.DotNetBar.ElementStyle()
-                            nodo1.Style.BackColor = Color.Yellow
+                            nodo1.StyleSelected.BackColor = Color.Yellow
                             If Not tNodeTrovato Then
                                 AdvTree1.SelectedNode = nodo1
                                 tNodeTrovato = True
@@ -364,7 +364,7 @@ Public Class ctrAlbero
                                     nodo2.Style = New DevComponents.DotNetBar.ElementStyle()
                                     nodo2.Style.BackColor = Color.Yellow
                                     nodo2.StyleSelected = New DevComponents.DotNetBar.ElementStyle()
-                                    nodo2.Style.BackColor = Color.Yellow
+                                    nodo2.StyleSelected.BackColor = Color.Yellow
                                     If Not tNodeTrovato Then
                                         AdvTree1.SelectedNode = nodo2
                                         tNodeTrovato = True
@@ -376,7 +376,7 @@ Public Class ctrAlbero
                                             nodo3.Style = New DevComponents.DotNetBar.ElementStyle()
                                             nodo3.Style.BackColor = Color.Yellow
                                             nodo3.StyleSelected = New DevComponents.DotNetBar.ElementStyle()
-                                            nodo3.Style.BackColor = Color.Yellow
+                                            nodo3.StyleSelected.BackColor = Color.Yellow
                                             If Not tNodeTrovato Then
                                                 AdvTree1.SelectedNode = nodo3
                                                 tNodeTrovato = True
@@ -388,7 +388,7 @@ Public Class ctrAlbero
                                                     nodo4.Style = New DevComponents.DotNetBar.ElementStyle()
                                                     nodo4.Style.BackColor = Color.Yellow
                                                     nodo4.StyleSelected = New DevComponents.DotNetBar.ElementStyle()
-                                                    nodo4.Style.BackColor = Color.Yellow
+                                                    nodo4.StyleSelected.BackColor = Color.Yellow
                                                     If Not tNodeTrovato Then
                                                         AdvTree1.SelectedNode = nodo4
                                                         tNodeTrovato = True
