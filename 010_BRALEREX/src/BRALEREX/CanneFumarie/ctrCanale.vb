@@ -249,11 +249,11 @@ Public Class ctrCanale
             Case Else
                 Dim a As Double = Canale.Diametro
                 Dim b As Double = Canale.Angolo
-                Canale.diametroIdraulicoInterno = (2 * (a + b)) / Math.Sqrt((a ^ 2 + b ^ 2) / 2)
+                Canale.diametroIdraulicoInterno = (a * b) / Math.Sqrt((a ^ 2 + b ^ 2) / 2)
 
-                a = a + Canale.Sp
-                b = b + Canale.Sp
-                Canale.diametroIdraulicoEsterno = (2 * (a + b)) / Math.Sqrt((a ^ 2 + b ^ 2) / 2)
+                a = a + (2 * Canale.Sp)
+                b = b + (2 * Canale.Sp)
+                Canale.diametroIdraulicoEsterno = (a * b) / Math.Sqrt((a ^ 2 + b ^ 2) / 2)
         End Select
 
         ' Modificato is cleared before Registrato is raised, so handlers already see the saved
@@ -450,6 +450,7 @@ Public Class ctrCanale
             Me.txtCamino_S.Text = frm.Strati.S
             Me.txtCamino_Rt.Text = Math.Round(frm.Strati.Rt, 3)
         End If
+        frm.Dispose()
 
     End Sub
     Private Sub chkAuto_CheckedChanged(sender As Object, e As EventArgs) Handles chkAuto.CheckedChanged
@@ -469,10 +470,11 @@ Public Class ctrCanale
 
         'Imposta le proprietà
         frm.ElencoPerdite = Canale.Accidentalità
-        e1 = frm.ShowDialog()
+        e1 = (frm.ShowDialog() = Windows.Forms.DialogResult.OK)
         If e1 Then
             Me.txtCamino_Z.Text = frm.Z
         End If
+        frm.Dispose()
 
     End Sub
 
