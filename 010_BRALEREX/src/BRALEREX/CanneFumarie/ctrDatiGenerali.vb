@@ -181,9 +181,10 @@ Public Class ctrDatiGenerali
 
                 Elementi.Comune.Comune_ForzaRicalcoloDatiClimaticiSilente_ArchivioGenerale(ilProgettoCanna.Città.Nome, False)
             End If
-            ' T1 becomes the largest of its current value and the monthly means read here. It is
-            ' not reset first, so a higher earlier T1 is kept: with T1 at 30 and monthly means up
-            ' to 24, it stays 30.
+            ' T1 becomes the largest of the monthly means read here. It starts from the first
+            ' month of the selected town, so an earlier T1 is not kept. With no town selected these
+            ' lines fail and T1 stays as it was.
+            ilProgettoCanna.DatiAmbiente.T1 = .txtComune.ComuneSelezionato.Temperatura_MediaMensile_2013(0)
             For i = 0 To 11
                 'calcolo $t1 come massimo tra i valori minimi valutati nei 12 mesi.
                 If (i <= 3) And (i >= 8) Then Continue For
