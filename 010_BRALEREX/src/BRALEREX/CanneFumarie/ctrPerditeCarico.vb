@@ -48,7 +48,7 @@ Public Class ctrPerditeCarico
         Me.gridPerditeCarico.ColStyles(2).Format = "#,##0.00"
         Me.gridPerditeCarico.ColStyles(3).Format = "#,##0"
 
-        Me.gridPerditeCarico.ColWidths(1) = Me.gridPerditeCarico.GridBounds.Width - Me.gridPerditeCarico.ColWidths(1) - Me.gridPerditeCarico.ColWidths(2) - 1
+        Me.gridPerditeCarico.ColWidths(1) = Me.gridPerditeCarico.GridBounds.Width - Me.gridPerditeCarico.ColWidths(2) - Me.gridPerditeCarico.ColWidths(3) - 1
 
 
         ' Aggiungo le accidentalità.
@@ -144,6 +144,7 @@ Public Class ctrPerditeCarico
 
         ' Z is the sum of value times count over all rows, e.g. 0.5 × 2 + 1.2 × 1 = 2.2.
         For i As Integer = 1 To gridPerditeCarico.RowCount
+            n = 0
             n = gridPerditeCarico.Item(i, 3).Text
             Valore = gridPerditeCarico.Item(i, 2).Text
             Z += Valore * n
