@@ -68,7 +68,7 @@ Public Class ctrRisultati_Temperature_Camino
         '****************************** UNITA' DI MISURA ************************************
 
         col = 1
-        gridMateriali.Item(col, 7).Text = "N s/m³" : col += 1
+        gridMateriali.Item(col, 7).Text = "N s/m²" : col += 1
         gridMateriali.Item(col, 7).Text = "W/(m K)" : col += 1
         gridMateriali.Item(col, 7).Text = "J(kg K)" : col += 1
         gridMateriali.Item(col, 7).Text = "--" : col += 1
