@@ -83,7 +83,7 @@ Public Class ctrRisultati_Temperature_Canale
         i = i + 1
         ' The counter is restarted so that units land on the same rows as the symbols.
         i = 1
-        gridMateriali(i, 7).Text = "N s/m³"
+        gridMateriali(i, 7).Text = "N s/m²"
         i = i + 1
         gridMateriali(i, 7).Text = "W/(m K)"
         i = i + 1
