@@ -102,6 +102,7 @@ Public Class ctr_Risultati
         grid.ColWidths.ResizeToFit(GridRangeInfo.Table)
 
         Strumenti.Griglia.EsportaXLS(grid, IO.Path.Combine(Strumenti.Programma.Folder_Progetti(), "calcoli.xls"), False, True, Syncfusion.GridExcelConverter.ConverterOptions.ColumnHeaders Or Syncfusion.GridExcelConverter.ConverterOptions.RowHeaders)
+        grid.Dispose()
     End Sub
     Private Sub initForm()
 
