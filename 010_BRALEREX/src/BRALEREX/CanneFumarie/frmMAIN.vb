@@ -117,7 +117,10 @@ Partial Public Class frmMAIN
         IO_AutoSave_InibisciTemporaneo(True)
         ApplicationButton1.Expanded = False
         Generale_controllaChiaveNelProgramma()
-        If IO_Chiudi() = False Then Return False
+        If IO_Chiudi() = False Then
+            IO_AutoSave_InibisciTemporaneo(False)
+            Return False
+        End If
         newnomefile = fileName
         If fileName = "" Then
             Dim dlg As New OpenFileDialog()
@@ -145,6 +148,7 @@ Partial Public Class frmMAIN
         ' The project file is an archive. It must be unpacked into the temporary folder before the
         ' XML below can be read.
         IO_Decomprimi()
+        Err.Clear()
 
         ilProgettoCanna = New Archivi.CanneFumarie.ProgettoCannaFumaria
         Dim sr As New IO.StreamReader(IO.Path.Combine(FolderTemp, "ProgettoCannaFumaria.xml"))
@@ -158,6 +162,17 @@ Partial Public Class frmMAIN
         xmlReader.ReadEndElement()
         xmlReader.Close()
         sr.Close()
+        If Err.Number <> 0 Then
+            MsgBox("Non è possibile aprire il progetto." & vbCr & Err.Description, MsgBoxStyle.Information, "BRALEREX")
+            ' The current project was closed above, so the window goes back to the start page.
+            pModo = E_MODO.E_SHOW_LASTFILES
+            Modo_Cambia()
+            nomeFileCannaFumaria = ""
+            IO_SvuotaTemp()
+            ProgressBar.Visible = False
+            IO_AutoSave_InibisciTemporaneo(False)
+            Return False
+        End If
 
         IO_PushFile(False)
         btnRecenti_Aggiorna.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
@@ -173,6 +188,7 @@ Partial Public Class frmMAIN
         Modificato = False
         IO_AutoSave_InibisciTemporaneo(False)
         IO_AutoSave_Disattiva()
+        Return True
     End Function
 
     Private Function IO_Nuovo(Optional ByVal SaltaWizard As Boolean = False) As Boolean
@@ -193,6 +209,11 @@ Partial Public Class frmMAIN
             frmamm.Owner = Me
             If frmamm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 pModo = E_MODO.E_PROGETTO_APERTO
+                nomeFileCannaFumaria = ""
+                Modo_Cambia()
+            Else
+                ' The current project was closed above, so the window goes back to the start page.
+                pModo = E_MODO.E_SHOW_LASTFILES
                 nomeFileCannaFumaria = ""
                 Modo_Cambia()
             End If
@@ -238,7 +259,10 @@ Partial Public Class frmMAIN
         ' The XML and the thumbnail must be written into the temporary folder before it is
         ' compressed into the project file.
         IO_SalvaFile()
-        IO_ComprimiProgettoCorrente()
+        If IO_ComprimiProgettoCorrente() = False Then
+            ProgressBar.Visible = False
+            Return False
+        End If
         IO_PushFile(True)
         btnRecenti_Aggiorna.RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
         Modo_AggiornaCaption()
@@ -411,6 +435,7 @@ Partial Public Class frmMAIN
         Dim frmamm As New ArchiviUI.frmGeneratoriNew(False, ArchiviUI.frmGeneratoriNew.E_TIPO_GENERATORE.TUTTI, Archivi.Elementi.Generatore.E_FLUIDO.NESSUNO, False, False, Nothing, False)
         frmamm.Owner = Me
         frmamm.ShowDialog()
+        frmamm.Dispose()
 
         frmamm = Nothing
     End Sub
