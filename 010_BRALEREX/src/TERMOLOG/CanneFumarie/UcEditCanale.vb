@@ -106,7 +106,7 @@ Public Class UcEditCanale
     Public Overrides Function Elimina() As Boolean
         Cursor.Current = Cursors.WaitCursor
         Try
-            If Not ArchivioGenerale.DABollitori.Delete(nomeDB, ilCanale.ID) Then
+            If Not ArchivioGenerale.DACanaleFumo.Delete(nomeDB, ilCanale.ID) Then
                 Return False
             Else
                 Return MyBase.Elimina()
@@ -149,6 +149,7 @@ Public Class UcEditCanale
     End Sub
 
     Private Sub InitCampiControllo()
+        strati = ""
         lookupProduttore.ID = -1
         txtNome.Text = ""
         txtModello.Text = ""
@@ -160,13 +161,15 @@ Public Class UcEditCanale
         txtRugosita.Value = 0
         txtResistenza.ReadOnly = False
         txtResistenza.Value = 0
+        txtSpessore.ReadOnly = False
+        txtSpessore.Value = 0
+        txtPmax.Value = 0
         txtArea.Value = 0
 
 
         pictureBox.Immagine = Nothing
         ' New entries start marked as favourite.
         btnPreferito.Checked = True
-        strati = ""
         CambiaImmaginePreferito()
 
     End Sub
