@@ -77,6 +77,7 @@ Namespace Global.TERMOLOG.Archivi
                             myWebProxy.Address = ub.Uri
                         End If
                         'Define Network Credential which may be required when using System Web Proxy
+                        ' Cloud_CaricaInfoLogin fills pusr with the proxy's port and pdom with its user name.
                         If String.IsNullOrEmpty(pdom) Then
                             myWebProxy.UseDefaultCredentials = True
                         Else
@@ -98,6 +99,7 @@ Namespace Global.TERMOLOG.Archivi
         Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
             On Error Resume Next
 
+            btnhelp_TicketRapido.Invalidate()
             Timer1.Start()
         End Sub
 
@@ -112,13 +114,13 @@ Namespace Global.TERMOLOG.Archivi
                 ' The count is capped at 9 so it stays one digit inside the 18-pixel circle. For
                 ' example, 12 replies show as 9.
                 If pNumMsg > 9 Then pNumMsg = 9
-                Dim RectNotifica As New RectangleF(btnhelp_TicketRapido.Right - 20, 2, 18, 18)
+                Dim RectNotifica As New RectangleF(btnhelp_TicketRapido.Width - 20, 2, 18, 18)
 
                 'Disegno il cerchio
                 e.Graphics.FillEllipse(Brushes.Red, RectNotifica)
 
                 'Disegno il numero
-                e.Graphics.DrawString(pNumMsg, Me.btnhelp_TicketRapido.Font, Brushes.White, btnhelp_TicketRapido.Right - 16, 2)
+                e.Graphics.DrawString(pNumMsg, Me.btnhelp_TicketRapido.Font, Brushes.White, btnhelp_TicketRapido.Width - 16, 2)
             End If
         End Sub
 
