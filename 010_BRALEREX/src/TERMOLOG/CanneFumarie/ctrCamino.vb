@@ -457,7 +457,7 @@ Public Class ctrCamino
         Dim frmPerd As New frmPerdite
         frmPerd.ElencoPerdite = Camino.Accidentalità
 
-        If frmPerd.ShowDialog() Then
+        If frmPerd.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtCamino_Z.Text = frmPerd.Z
         End If
     End Sub
