@@ -64,8 +64,9 @@ Public Class ctrComignolo
         Me.txtComignolo_Press.Text = Me.Comignolo.Pressione
         Me.chkAuto.Checked = Me.Comignolo.CalcoloAutomaticoR
         ' Setting the index after r raises SelectedIndexChanged. When the index changes, this
-        ' overwrites the shown r with the material's default.
+        ' overwrites the shown r with the material's default, so the stored r is shown again.
         Me.cmbComignolo_materiale.SelectedIndex = Me.Comignolo.Materiale
+        Me.txtComignolo_r.Text = Me.Comignolo.r
 
         pEsci = False
         ' Must stay last, because every assignment above fires a change handler that sets
@@ -137,7 +138,7 @@ Public Class ctrComignolo
 
         ' Unchecking only disables the inputs. Their values remain and Registra still saves them.
         Me.cmbComignolo_materiale.Enabled = Me.chkComignolo.Checked
-        Me.LinkLabel1.Enabled = Me.chkComignolo.Checked
+        Me.LinkLabel1.Enabled = Me.chkComignolo.Checked AndAlso Me.chkAuto.Checked
         Me.LinkLabel2.Enabled = Me.chkComignolo.Checked
         Me.chkAuto.Enabled = Me.chkComignolo.Checked
 
@@ -186,15 +187,16 @@ Public Class ctrComignolo
             Me.txtComignolo_s.Text = myRres.Strati.S
             Me.txtComignolo_Rt.Text = Math.Round(myRres.Strati.Rt, 3)
         End If
+        myRres.Dispose()
     End Sub
 
     Private Sub chkAuto_CheckedChanged(sender As Object, e As EventArgs) Handles chkAuto.CheckedChanged
         '---------------------------------------------------------------------------------------
         Me.txtComignolo_Rt.ReadOnly = Me.chkAuto.Checked
         Me.txtComignolo_s.ReadOnly = Me.chkAuto.Checked
-        ' LinkLabel1 is also set by chkComignolo_CheckedChanged, so whichever handler runs last
-        ' decides its state.
-        Me.LinkLabel1.Enabled = Me.chkAuto.Checked
+        ' LinkLabel1 is also set by chkComignolo_CheckedChanged. Both handlers use both check
+        ' boxes, so the order does not matter.
+        Me.LinkLabel1.Enabled = Me.chkAuto.Checked AndAlso Me.chkComignolo.Checked
         '---------------------------------------------------------------------------------------
 
     End Sub
@@ -205,9 +207,10 @@ Public Class ctrComignolo
 
         myfrm.ElencoPerdite = Me.Comignolo.Accidentalità
 
-        If myfrm.ShowDialog() <> DialogResult.None Then
+        If myfrm.ShowDialog() = DialogResult.OK Then
             Me.txtComignolo_Z.Text = myfrm.Z
         End If
+        myfrm.Dispose()
     End Sub
 
 
