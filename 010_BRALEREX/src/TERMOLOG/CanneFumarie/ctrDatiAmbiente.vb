@@ -291,13 +291,14 @@ Public Class ctrDatiAmbiente
         Dim frm As New frmPerdite
 
         frm.ElencoPerdite = ilProgettoCanna.DatiAmbiente.Accidentalità
-        If frm.ShowDialog() Then
+        If frm.ShowDialog() = DialogResult.OK Then
 
             ' Only the text box changes here. Its TextChanged marks the panel as modified, and the
             ' project value is updated on Registra.
             txtAdduzione_z.Text = frm.Z
 
         End If
+        frm.Dispose()
 
 
     End Sub
