@@ -458,6 +458,8 @@ Public Class ctrGeneratoreCamino
                     Me.cmbTipoGeneratore.SelectedIndex = 13
             End Select
 
+            ' This pane is shown only for the open fireplace (index 0), so the kind goes back to
+            ' it whatever the archive's system mapped to above.
             Me.cmbTipoGeneratore.SelectedIndex = 0
 
             ' The numbers are positions in cmbCombustibile.
@@ -483,6 +485,8 @@ Public Class ctrGeneratoreCamino
             End Select
 
         End If
+
+        fGen.Dispose()
 
     End Sub
 
