@@ -31,9 +31,9 @@ Public Class ctrGeneratoreMotore
                     cmbTipoGeneratore.SelectedIndex = 13
                 Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.TERMOCOPPIA
                     cmbTipoGeneratore.SelectedIndex = 13
+                Case Else
+                    cmbTipoGeneratore.SelectedIndex = 0
             End Select
-
-            cmbTipoGeneratore.SelectedIndex = 0
 
             ' Several archive fuels share one list position, so the selected item cannot be mapped
             ' back to a single fuel. A fuel not listed here keeps the current selection.
@@ -50,6 +50,7 @@ Public Class ctrGeneratoreMotore
             End Select
         End If
 
+        frmM.Dispose()
     End Sub
 End Class
 End Namespace
