@@ -475,11 +475,11 @@ Public Class ctrGeneratoreCamino
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.gasolio
                     Me.cmbCombustibile.SelectedIndex = 2
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.metano
-                    Me.cmbCombustibile.SelectedIndex = 1
+                    Me.cmbCombustibile.SelectedIndex = 0
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.nd
                     Me.cmbCombustibile.SelectedIndex = 0
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.gpl
-                    Me.cmbCombustibile.SelectedIndex = 3
+                    Me.cmbCombustibile.SelectedIndex = 1
                 Case Archivi.Elementi.Generatore.E_COMBUSTIBILE_GEN.busta
                     Me.cmbCombustibile.SelectedIndex = 2
             End Select

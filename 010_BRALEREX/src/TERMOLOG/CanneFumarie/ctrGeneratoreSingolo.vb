@@ -794,8 +794,9 @@ Public Class ctrGeneratoreSingolo
                 cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_D
             Case Elementi.Generatore.E_SISTEMA_GENERAZIONE.INVOLUCRO_STAGNO
                 cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_D
+            Case Else
+                cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_A0
         End Select
-        cmbTipoGeneratore.SelectedIndex = GeneratoreCanne.E_TIPO.Tipo_A0
         ' Intermittent operation maps to index 0 (fixed power), anything else to 1 (variable).
         ' Setting the combo fires cmbModulante_SelectedIndexChanged, which enables or disables the
         ' minimum boxes.
@@ -805,15 +806,15 @@ Public Class ctrGeneratoreSingolo
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.CARBONE_ANTRACITE
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.CARBONE_COKE
-                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE
+                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.CARBONE_COKE
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.GASOLIO
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.GASOLIO
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS_LIQUIDO
-                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE
+                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.GPL
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS_LIQUIDO_FUMI_SECCHI
-                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE
+                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.GPL
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS_NATURALE
-                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.CARBONE_ANTRACITE
+                cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.METANO
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.GAS_NATURALE_FUMI_SECCHI
                 cmbCombustibile.SelectedIndex = GeneratoreCanne.E_COMBUSTIBILE.METANO
             Case Elementi.Generatore.E_COMBUSTIBILE_GEN.LEGNA
@@ -827,8 +828,9 @@ Public Class ctrGeneratoreSingolo
     End Sub
 
     Private Sub btnTiraggioMin_Click(sender As Object, e As EventArgs) Handles btnTiraggioMin.Click
-        ' Unlike the other compute buttons this handler has no On Error Resume Next, so a missing
-        ' fuel key or a non-numeric box raises an exception to the caller.
+        ' Like the other compute buttons, a missing fuel key or a non-numeric box is skipped by
+        ' On Error Resume Next.
+        On Error Resume Next
         Dim c As New cl_calcola
         Dim dizionarioCombustibili As New Dictionary(Of String, cl_Combustibile)
         If IO.File.Exists(frmMAIN.FileCombustibili) Then
