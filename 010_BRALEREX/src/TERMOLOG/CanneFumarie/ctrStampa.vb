@@ -47,6 +47,7 @@ Public Class ctrStampa
         If File.Exists(nomeFile) Then
             If MsgBox("Elimino il documento selezionato?", vbYesNo + vbQuestion, "Attenzione") = vbNo Then Return False
             File.Delete(nomeFile)
+            If File.Exists(nomeFile) Then Return False
             AdvTree1.SelectedNode.Remove()
             textControl1.Text = ""
             EliminaFileSelezionato = True
