@@ -195,9 +195,9 @@ Partial Public Class frmMAIN
                 TariaPrec = th1
                 Dim nint As Integer = 0
                 If calcCamino.Ltot * i <= ilProgettoCanna.Generatori(0).CaminoFumo.L * ilProgettoCanna.Generatori(0).CaminoFumo.PercCentrale / 100 Then
-                    ThP = calcCanale.Tub
+                    ThP = calcCamino.Tub
                 ElseIf calcCamino.Ltot * i <= ilProgettoCanna.Generatori(0).CaminoFumo.L * (ilProgettoCanna.Generatori(0).CaminoFumo.PercCentrale + ilProgettoCanna.Generatori(0).CaminoFumo.PercZR) / 100 Then
-                    ThP = calcCanale.Tuh
+                    ThP = calcCamino.Tuh
                 ElseIf calcCamino.Ltot * i <= ilProgettoCanna.Generatori(0).CaminoFumo.L * (ilProgettoCanna.Generatori(0).CaminoFumo.PercCentrale + ilProgettoCanna.Generatori(0).CaminoFumo.PercZR + ilProgettoCanna.Generatori(0).CaminoFumo.PercZNC) / 100 Then
                     ThP = calcCamino.Tuu
                 Else
@@ -212,8 +212,8 @@ Partial Public Class frmMAIN
                     Dim ai_local As Double
                     Dim th_calc As Double
 
-                    kmin = calcCanale.kminVj(tstar, m, 1, tstar2, mAria)
-                    ai_local = calcCanale.alfa_i(tstar, m)
+                    kmin = calcCamino.kminVj(tstar, m, 1, tstar2, mAria)
+                    ai_local = calcCamino.alfa_i(tstar, m)
                     th_calc = th0 - kmin / ai_local * (th0 - th1)
 
                     If th_calc < tSat0 - 0.5 Then
