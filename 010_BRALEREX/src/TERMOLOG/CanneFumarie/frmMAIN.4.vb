@@ -448,7 +448,7 @@ Partial Public Class frmMAIN
                     Tm_tarrParBMinR = Tm_tarrParBMinR + tratto.Tm * tratto.Ltot
                 Next
                 Tm_tarrParBMinR = Tm_tarrParBMinR / LtotBi_TarrParMin_PresMin
-                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMin_PresMin - 273.15
+                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMinR - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Te = risultatiTir_NG_tubi_separati_riscaldamento(0).Tin - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Too = risultatiTir_NG_tubi_separati_riscaldamento(risultatiTir_NG_tubi_separati_riscaldamento.Count - 1).Tout - 273.15
                 clsCalcoloNG_TarMin_PresMin.Ltot = LtotBi_TarrParMin_PresMin
@@ -457,7 +457,7 @@ Partial Public Class frmMAIN
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_tarrParBMinR, portataMassima)
                 PR_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PRR(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
                 PBCR_TarrParMin_PresMin = clsCalcoloNG_TarMin_PresMin.PF(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
-                clsCalcoloNG_TarMin_PresMin.risultati.PG = G_TarrParMin_PresMin
+                clsCalcoloNG_TarMin_PresMin.risultati.PG = PG_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.risultati.PRR = PR_TarrPgFumi_pot_max_SEmin
                 clsCalcoloNG_TarMin_PresMin.risultati.PF = PBCR_TarrParMin_PresMin
                 ' In the parallel layout the draught is the sum of the four terms computed above,
@@ -540,6 +540,8 @@ Partial Public Class frmMAIN
                 To_Tari_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.Too(To_Tari_pot_max_SEmax, Tm_Tari_pot_max_SEmin, portataMassima, tirMinimoCaldaia)
                 ' PH takes the chimney's own mean temperature from the run just above.
                 PH_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PH(Tm_Tari_pot_max_SEmin)
+                ' ro2 and w2 are the flue pipe's state (its mean temperature and its own area A), which
+                ' PG compares with the chimney's, as the parallel layout does by copying them.
                 clsCalcoloNG_TarMin_PresMin.ro2 = clsCalcoloNG_TarMin_PresMin.ro_m(Tm_Tari_pot_max_SEmax)
                 clsCalcoloNG_TarMin_PresMin.w2 = clsCalcoloNG_TarMin_PresMin.wm(Tm_Tari_pot_max_SEmax, portataMassima, clsCalcoloNG_TarMin_PresMax.A)
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_Tari_pot_max_SEmin, portataMassima)
@@ -686,7 +688,7 @@ Partial Public Class frmMAIN
                     Tm_tarrParBMinR = Tm_tarrParBMinR + tratto.Tm * tratto.Ltot
                 Next
                 Tm_tarrParBMinR = Tm_tarrParBMinR / LtotBi_TarrParMin_PresMin
-                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMin_PresMin - 273.15
+                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMinR - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Te = risultatiTir_NG_tubi_separati_riscaldamento(0).Tin - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Too = risultatiTir_NG_tubi_separati_riscaldamento(risultatiTir_NG_tubi_separati_riscaldamento.Count - 1).Tout - 273.15
                 clsCalcoloNG_TarMin_PresMin.Ltot = LtotBi_TarrParMin_PresMin
@@ -694,7 +696,7 @@ Partial Public Class frmMAIN
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_tarrParBMinR, portataMassima)
                 PR_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PRR(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
                 PBCR_TarrParMin_PresMin = clsCalcoloNG_TarMin_PresMin.PF(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
-                clsCalcoloNG_TarMin_PresMin.risultati.PG = G_TarrParMin_PresMin
+                clsCalcoloNG_TarMin_PresMin.risultati.PG = PG_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.risultati.PRR = PR_TarrPgFumi_pot_max_SEmin
                 clsCalcoloNG_TarMin_PresMin.risultati.PF = PBCR_TarrParMin_PresMin
                 PB_Tari_pot_max_SEmax = tiraggioTermicoRB3 + tiraggioTermicoRB4 + tiraggioTermicoRB1 + tiraggioTermicoRB2
@@ -922,7 +924,7 @@ Partial Public Class frmMAIN
                     Tm_tarrParBMinR = Tm_tarrParBMinR + tratto.Tm * tratto.Ltot
                 Next
                 Tm_tarrParBMinR = Tm_tarrParBMinR / LtotBi_TarrParMin_PresMin
-                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMin_PresMin - 273.15
+                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMinR - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Te = risultatiTir_NG_tubi_separati_riscaldamento(0).Tin - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Too = risultatiTir_NG_tubi_separati_riscaldamento(risultatiTir_NG_tubi_separati_riscaldamento.Count - 1).Tout - 273.15
                 clsCalcoloNG_TarMin_PresMin.Ltot = LtotBi_TarrParMin_PresMin
@@ -930,7 +932,7 @@ Partial Public Class frmMAIN
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_tarrParBMinR, portataMassima)
                 PR_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PRR(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
                 PBCR_TarrParMin_PresMin = clsCalcoloNG_TarMin_PresMin.PF(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
-                clsCalcoloNG_TarMin_PresMin.risultati.PG = G_TarrParMin_PresMin
+                clsCalcoloNG_TarMin_PresMin.risultati.PG = PG_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.risultati.PRR = PR_TarrPgFumi_pot_max_SEmin
                 clsCalcoloNG_TarMin_PresMin.risultati.PF = PBCR_TarrParMin_PresMin
                 PB_Tari_pot_max_SEmax = tiraggioTermicoRB3 + tiraggioTermicoRB4 + tiraggioTermicoRB1 + tiraggioTermicoRB2
@@ -1164,7 +1166,7 @@ Partial Public Class frmMAIN
                     Tm_tarrParBMinR = Tm_tarrParBMinR + tratto.Tm * tratto.Ltot
                 Next
                 Tm_tarrParBMinR = Tm_tarrParBMinR / LtotBi_TarrParMin_PresMin
-                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMin_PresMin - 273.15
+                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMinR - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Te = risultatiTir_NG_tubi_separati_riscaldamento(0).Tin - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Too = risultatiTir_NG_tubi_separati_riscaldamento(risultatiTir_NG_tubi_separati_riscaldamento.Count - 1).Tout - 273.15
                 clsCalcoloNG_TarMin_PresMin.Ltot = LtotBi_TarrParMin_PresMin
@@ -1172,14 +1174,14 @@ Partial Public Class frmMAIN
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_tarrParBMinR, portataMassima)
                 PR_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PRR(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
                 PBCR_TarrParMin_PresMin = clsCalcoloNG_TarMin_PresMin.PF(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
-                clsCalcoloNG_TarMin_PresMin.risultati.PG = G_TarrParMin_PresMin
+                clsCalcoloNG_TarMin_PresMin.risultati.PG = PG_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.risultati.PRR = PR_TarrPgFumi_pot_max_SEmin
                 clsCalcoloNG_TarMin_PresMin.risultati.PF = PBCR_TarrParMin_PresMin
                 PB_Tari_pot_max_SEmax = tiraggioTermicoRB3 + tiraggioTermicoRB4 + tiraggioTermicoRB1 + tiraggioTermicoRB2
                 clsCalcoloNG_TarMin_PresMax.risultati.PB = PB_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.Tsp()
                 clsCalcoloNG_TarMin_PresMin.TG()
-                If ilProgettoCanna.Generatori(0).Tipo = GeneratoreCanne.E_TIPO.Caldaia_Aperta Then
+                If ilProgettoCanna.TipoDiCalcolo = ProgettoCannaFumaria.E_TIPO_CALCOLO.Termoingegneria Then
                     PwMax = ilProgettoCanna.Generatori(0).PwMax
                 Else
                     PwMax = ilProgettoCanna.Generatori(0).Pw0_max
@@ -1382,7 +1384,7 @@ Partial Public Class frmMAIN
                     Tm_tarrParBMinR = Tm_tarrParBMinR + tratto.Tm * tratto.Ltot
                 Next
                 Tm_tarrParBMinR = Tm_tarrParBMinR / LtotBi_TarrParMin_PresMin
-                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMin_PresMin - 273.15
+                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMinR - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Te = risultatiTir_NG_tubi_separati_riscaldamento(0).Tin - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Too = risultatiTir_NG_tubi_separati_riscaldamento(risultatiTir_NG_tubi_separati_riscaldamento.Count - 1).Tout - 273.15
                 clsCalcoloNG_TarMin_PresMin.Ltot = LtotBi_TarrParMin_PresMin
@@ -1390,7 +1392,7 @@ Partial Public Class frmMAIN
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_tarrParBMinR, portataMassima)
                 PR_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PRR(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
                 PBCR_TarrParMin_PresMin = clsCalcoloNG_TarMin_PresMin.PF(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
-                clsCalcoloNG_TarMin_PresMin.risultati.PG = G_TarrParMin_PresMin
+                clsCalcoloNG_TarMin_PresMin.risultati.PG = PG_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.risultati.PRR = PR_TarrPgFumi_pot_max_SEmin
                 clsCalcoloNG_TarMin_PresMin.risultati.PF = PBCR_TarrParMin_PresMin
                 PB_Tari_pot_max_SEmax = tiraggioTermicoRB3 + tiraggioTermicoRB4 + tiraggioTermicoRB1 + tiraggioTermicoRB2
@@ -1614,7 +1616,7 @@ Partial Public Class frmMAIN
                     Tm_tarrParBMinR = Tm_tarrParBMinR + tratto.Tm * tratto.Ltot
                 Next
                 Tm_tarrParBMinR = Tm_tarrParBMinR / LtotBi_TarrParMin_PresMin
-                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMin_PresMin - 273.15
+                clsCalcoloNG_TarMin_PresMin.risultati.Tm = Tm_tarrParBMinR - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Te = risultatiTir_NG_tubi_separati_riscaldamento(0).Tin - 273.15
                 clsCalcoloNG_TarMin_PresMin.risultati.Too = risultatiTir_NG_tubi_separati_riscaldamento(risultatiTir_NG_tubi_separati_riscaldamento.Count - 1).Tout - 273.15
                 clsCalcoloNG_TarMin_PresMin.Ltot = LtotBi_TarrParMin_PresMin
@@ -1622,7 +1624,7 @@ Partial Public Class frmMAIN
                 PG_Tari_pot_max_SEmax = clsCalcoloNG_TarMin_PresMin.PG(Tm_tarrParBMinR, portataMassima)
                 PR_TarrPgFumi_pot_max_SEmin = clsCalcoloNG_TarMin_PresMin.PRR(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
                 PBCR_TarrParMin_PresMin = clsCalcoloNG_TarMin_PresMin.PF(Tm_tarrParBMinR, tirMassimoCaldaia, portataMassima, PG_Tari_pot_max_SEmax)
-                clsCalcoloNG_TarMin_PresMin.risultati.PG = G_TarrParMin_PresMin
+                clsCalcoloNG_TarMin_PresMin.risultati.PG = PG_Tari_pot_max_SEmax
                 clsCalcoloNG_TarMin_PresMin.risultati.PRR = PR_TarrPgFumi_pot_max_SEmin
                 clsCalcoloNG_TarMin_PresMin.risultati.PF = PBCR_TarrParMin_PresMin
                 PB_Tari_pot_max_SEmax = tiraggioTermicoRB3 + tiraggioTermicoRB4 + tiraggioTermicoRB1 + tiraggioTermicoRB2
