@@ -32,6 +32,7 @@ Partial Public Class frmMAIN
 
     Private Sub btnStampa_RelazioneTecnica_Click(sender As System.Object, e As System.EventArgs) Handles btnStampa_RelazioneTecnica.Click
         On Error Resume Next
+        If BackgroundWorker1.IsBusy Then Exit Sub
         frs = New Strumenti.frmStatus()
         frs.lblStato.Visible = True
         frs.lblStato.Text = "Calcolo in corso ..."
@@ -54,17 +55,20 @@ Partial Public Class frmMAIN
         ' Autosave is held off while calcolaCamino fills risultati, then released. Both calls set
         ' a plain field from the worker thread.
         IO_AutoSave_InibisciTemporaneo(True)
-        risultati = calcolaCamino()
-        IO_AutoSave_InibisciTemporaneo(False)
+        Try
+            risultati = calcolaCamino()
+        Finally
+            IO_AutoSave_InibisciTemporaneo(False)
+        End Try
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         frs.Hide()
         form_SpegniTuttiIPannelli(Me.PanelStampa)
 
-        ' When the calculation returns Nothing, no report is built and the print panel stays as
-        ' cleared above.
-        If risultati Is Nothing Then
+        ' When the calculation fails or returns Nothing, no report is built and the print panel
+        ' stays as cleared above.
+        If risultati Is Nothing OrElse e.Error IsNot Nothing Then
         Else
             CtrStampa1.FolderTemp = FolderTemp
             compila_Relazione(risultati)
@@ -77,14 +81,18 @@ Partial Public Class frmMAIN
     Private Sub BackgroundWorker3_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
 
         IO_AutoSave_InibisciTemporaneo(True)
-        risultati = calcolaCamino()
-        IO_AutoSave_InibisciTemporaneo(False)
+        Try
+            risultati = calcolaCamino()
+        Finally
+            IO_AutoSave_InibisciTemporaneo(False)
+        End Try
     End Sub
 
     Private Sub BackgroundWorker3_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker3.RunWorkerCompleted
         On Error Resume Next
         frs.Hide()
         form_SpegniTuttiIPannelli(Me.PanelCalcolo)
+        If e.Error IsNot Nothing Then Exit Sub
 
         ' When the calculation returns Nothing, twelve empty results are handed to ctr_Risultati
         ' so it can still load.
@@ -120,6 +128,7 @@ Partial Public Class frmMAIN
             If ModificaPendente() = False Then Exit Sub
             form_SpegniTuttiIPannelli(Me.PanelCalcolo)
             Me.SplitContainerMain.Panel1Collapsed = True
+            If BackgroundWorker3.IsBusy Then Exit Sub
             frs = New Strumenti.frmStatus()
             frs.lblStato.Visible = True
             frs.lblStato.Text = "Calcolo in corso ..."
@@ -142,6 +151,7 @@ Partial Public Class frmMAIN
 
     Private WithEvents TimerAutoSave As System.Windows.Forms.Timer
     Private _pMinutiPerAutoSave As Integer
+    Private _pAutoSaveRiuscito As Boolean
 
     Private Property pMinutiPerAutoSave As Integer
         Get
@@ -232,7 +242,7 @@ Partial Public Class frmMAIN
                 IO_AutoSave_Sospendi()
                 If IO_Autosave_FileModificati() Then
                     IO_AutoSave_Comprimi()
-                    IO_Autosave_AggiornaUltimaData()
+                    If _pAutoSaveRiuscito Then IO_Autosave_AggiornaUltimaData()
                 End If
 
                 If Archivi.Globale.ilProgettoCanna.AutoSaveSuReteAvvisato Then
@@ -325,7 +335,8 @@ Partial Public Class frmMAIN
         Application.DoEvents()
         _form.Refresh()
 
-        If IO_Comprimi() Then
+        _pAutoSaveRiuscito = IO_Comprimi()
+        If _pAutoSaveRiuscito Then
         Else
             IO_AutoSave_Log("Nome non ancora assegnato")
         End If
