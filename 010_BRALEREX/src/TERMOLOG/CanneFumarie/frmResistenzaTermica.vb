@@ -33,19 +33,26 @@ Public Class frmResistenzaTermica
         On Error Resume Next
     End Sub
     Public Function registra() As Boolean
-        On Error Resume Next
-        If CtrResistenzaCanna1.Registra = False Then Return False
+        Try
+            If CtrResistenzaCanna1.Registra = False Then Return False
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Return False
+        End Try
         Return True
 
     End Function
 
 
     Sub Mostra()
-        On Error Resume Next
-        ' Strati must be set before New_Load and Aggiorna. Errors here are silently skipped.
-        CtrResistenzaCanna1.Strati = Strati
-        CtrResistenzaCanna1.New_Load()
-        CtrResistenzaCanna1.Aggiorna()
+        ' Strati must be set before New_Load and Aggiorna. Errors here are reported to the user.
+        Try
+            CtrResistenzaCanna1.Strati = Strati
+            CtrResistenzaCanna1.New_Load()
+            CtrResistenzaCanna1.Aggiorna()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
 
     End Sub
 
