@@ -212,7 +212,7 @@ Public Class frmWizard
         Else
 
             selectedGeneratore = cmbGeneratore.SelectedItem
-            My.Settings.UltimaCaldaia = selectedGeneratore.GUID
+            My.Settings.UltimaCaldaia = selectedGeneratore.Id.ToString
 
 
         End If
