@@ -329,6 +329,8 @@ Public Class browserComputo
         grigliaComputi(r, 6).HorizontalAlignment = GridHorizontalAlignment.Right
 
         grigliaComputi(r, 1).Text = "Totale senza IVA"
+        grigliaComputi(r, IIf(miteAttivo, 1, 2)).HorizontalAlignment = GridHorizontalAlignment.Right
+        grigliaComputi(r, IIf(miteAttivo, 1, 2)).Text = "Totale senza IVA"
         grigliaComputi(r, 1).Tag = True
         grigliaComputi(r, 6).Text = TotaleSenzaIVA.ToString("#,0.00", itIT)
 
@@ -347,6 +349,8 @@ Public Class browserComputo
         grigliaComputi(r, 6).HorizontalAlignment = GridHorizontalAlignment.Right
 
         grigliaComputi(r, 1).Text = "IVA"
+        grigliaComputi(r, IIf(miteAttivo, 1, 2)).HorizontalAlignment = GridHorizontalAlignment.Right
+        grigliaComputi(r, IIf(miteAttivo, 1, 2)).Text = "IVA"
         grigliaComputi(r, 1).Tag = True
         grigliaComputi(r, 6).Text = TotaleIVA.ToString("#,0.00", itIT)
 
@@ -365,6 +369,8 @@ Public Class browserComputo
         grigliaComputi(r, 6).HorizontalAlignment = GridHorizontalAlignment.Right
 
         grigliaComputi(r, 1).Text = "Totale con IVA"
+        grigliaComputi(r, IIf(miteAttivo, 1, 2)).HorizontalAlignment = GridHorizontalAlignment.Right
+        grigliaComputi(r, IIf(miteAttivo, 1, 2)).Text = "Totale con IVA"
         grigliaComputi(r, 1).Tag = True
         ' For example, 100,00 + 22,00 is shown as "122,00".
         grigliaComputi(r, 6).Text = (TotaleSenzaIVA + TotaleIVA).ToString("#,0.00", itIT)
@@ -424,9 +430,9 @@ Public Class browserComputo
             If Not IsNothing(grigliaComputi(r, 1).Control) Then Continue For
             ' Skipping the total rows keeps an existing total from being counted again.
             If èRigaTotale(r) Then Continue For
-            ' CSng parses with the current culture, but the text was formatted in it-IT. The two
-            ' must agree for "1.234,50" to read back as 1234.5.
-            totr = CSng(grigliaComputi(r, 6).Text) * CSng(grigliaComputi(r, 7).Text)
+            ' The text was formatted in it-IT and is parsed in it-IT, so "1.234,50" reads back
+            ' as 1234.5.
+            totr = Single.Parse(grigliaComputi(r, 6).Text, itIT) * Single.Parse(grigliaComputi(r, 7).Text, itIT)
             TotaleSenzaIVA += totr
             tot += totr
             ' A row with an empty IVA cell adds to the net total but adds no VAT.
