@@ -38,6 +38,8 @@ Partial Public Class ctrCompilaComputo
         grigliaComputi(RigaTotale, 1).HorizontalAlignment = GridHorizontalAlignment.Right
         grigliaComputi(RigaTotale, 6).HorizontalAlignment = GridHorizontalAlignment.Right
         grigliaComputi(RigaTotale, 1).Text = IIf(True, "Totale senza IVA", "Totale")
+        grigliaComputi(RigaTotale, IIf(miteAttivo, 1, 2)).HorizontalAlignment = GridHorizontalAlignment.Right
+        grigliaComputi(RigaTotale, IIf(miteAttivo, 1, 2)).Text = "Totale senza IVA"
         grigliaComputi(RigaTotale, 1).Tag = True
         ' The amount is formatted with group separators and two decimals using itIT. For example,
         ' 1234.5 becomes 1.234,50 under an Italian culture.
@@ -62,6 +64,8 @@ Partial Public Class ctrCompilaComputo
         grigliaComputi(RigaTotale, 1).HorizontalAlignment = GridHorizontalAlignment.Right
         grigliaComputi(RigaTotale, 6).HorizontalAlignment = GridHorizontalAlignment.Right
         grigliaComputi(RigaTotale, 1).Text = "IVA"
+        grigliaComputi(RigaTotale, IIf(miteAttivo, 1, 2)).HorizontalAlignment = GridHorizontalAlignment.Right
+        grigliaComputi(RigaTotale, IIf(miteAttivo, 1, 2)).Text = "IVA"
         grigliaComputi(RigaTotale, 1).Tag = True
         grigliaComputi(RigaTotale, 6).Text = TotaleIVA.ToString("#,0.00", itIT)
 
@@ -81,6 +85,8 @@ Partial Public Class ctrCompilaComputo
         grigliaComputi(RigaTotale, 1).HorizontalAlignment = GridHorizontalAlignment.Right
         grigliaComputi(RigaTotale, 6).HorizontalAlignment = GridHorizontalAlignment.Right
         grigliaComputi(RigaTotale, 1).Text = "Totale con IVA"
+        grigliaComputi(RigaTotale, IIf(miteAttivo, 1, 2)).HorizontalAlignment = GridHorizontalAlignment.Right
+        grigliaComputi(RigaTotale, IIf(miteAttivo, 1, 2)).Text = "Totale con IVA"
         grigliaComputi(RigaTotale, 1).Tag = True
         grigliaComputi(RigaTotale, 6).Text = ((TotaleSenzaIVA + TotaleIVA).ToString("#,0.00", itIT))
 
@@ -255,7 +261,7 @@ Partial Public Class ctrCompilaComputo
     End Function
 
     Private Sub btnScarica_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
-        Dim f1 As New frmSelezionaComputo(t, True)
+        Using f1 As New frmSelezionaComputo(t, True)
 
         'carichiamo da cloud il computo stesso
         If f1.ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -268,6 +274,7 @@ Partial Public Class ctrCompilaComputo
             salvaTAGQTO()
             mostraPreventivo(pSelectedEstimatesProduct, True)
         End If
+        End Using
     End Sub
 
     Public Sub Carica(nomeFileXML As String, Optional noRigaTotale As Boolean = False)
@@ -279,19 +286,26 @@ Partial Public Class ctrCompilaComputo
         Dim sr As New IO.StreamReader(nomeFileXML)
         Dim xr As New XmlTextReader(sr)
         ReadXml(xr, noRigaTotale)
+        ' ReadXml skips its own errors, so a malformed or truncated file shows only in the
+        ' reader, which is left in the Error state.
+        If xr.ReadState = ReadState.Error Then
+            logga("Computo non leggibile: " & nomeFileXML)
+            If Not noUI Then LOGICAL_ControlliBase.Helper.LogicalMessageBox.LogicalMessageBox.Show_Errore("Il computo salvato non è leggibile e potrebbe essere incompleto")
+        End If
         ' The XML reader is closed before its underlying stream.
         xr.Close()
         sr.Close()
     End Sub
 
     Public Sub Salva(nomeFileXML As String)
-        On Error Resume Next
-
         Dim sr As New IO.StreamWriter(nomeFileXML)
         Dim xr As New XmlTextWriter(sr)
-        WriteXml(xr)
-        xr.Close()
-        sr.Close()
+        Try
+            WriteXml(xr)
+        Finally
+            xr.Close()
+            sr.Close()
+        End Try
     End Sub
 
     Public Sub CaricaSettings(nomeFileXML As String)
