@@ -110,7 +110,8 @@ Partial Public Class ctrCompilaComputo
 
             If Not IsNothing(prodottoDroppato) AndAlso
                 Not IsNothing(prodottoDroppato.UnitàMisura) AndAlso Not IsNothing(prodottoDroppato.Prezzo) AndAlso
-                prodottoDroppato.UnitàMisura.Trim <> "" AndAlso prodottoDroppato.Prezzo.Trim <> "" Then
+                prodottoDroppato.UnitàMisura.Trim <> "" AndAlso prodottoDroppato.Prezzo.Trim <> "" AndAlso
+                Not Me.voceGiàPresente(prodottoDroppato.Codice, listinoSelezionato.Codice) Then
 
                 ' The total row is removed first so the new item is appended above it rather than
                 ' after it.
@@ -214,7 +215,8 @@ Partial Public Class ctrCompilaComputo
                     Not IsNothing(prodottoDroppato.UnitàMisura) AndAlso
                     Not IsNothing(prodottoDroppato.Prezzo) AndAlso
                     prodottoDroppato.UnitàMisura.Trim <> "" AndAlso
-                    prodottoDroppato.Prezzo.Trim <> "" Then
+                    prodottoDroppato.Prezzo.Trim <> "" AndAlso
+                    Not Me.voceGiàPresente(prodottoDroppato.Codice, listinoSelezionato.Codice) Then
 
                 ' This follows the same sequence as the drop handler, so both entry points add a
                 ' row in the same way.
@@ -300,7 +302,7 @@ Partial Public Class ctrCompilaComputo
         'se alzo di un livello la riga selezionata (una riga che si trova subito sopra è ancora una riga controllo) allora la elimino
         Dim i As Integer
 
-        For i = 1 To rowCount Step 1
+        For i = rowCount To 1 Step -1
             If Not IsNothing(grigliaComputi(i, 1).Control) Then
                 Me.grigliaComputi.Rows.RemoveRange(i, i)
             End If
@@ -308,7 +310,7 @@ Partial Public Class ctrCompilaComputo
 
         rowCount = Me.grigliaComputi.RowCount
 
-        For i = 1 To rowCount Step 1
+        For i = rowCount To 1 Step -1
             If IsNothing(grigliaComputi(i, 1).Control) AndAlso (IsNothing(grigliaComputi(i, 2).Tag) OrElse grigliaComputi(i, 2).Tag.Trim = "") Then
                 Me.grigliaComputi.Rows.RemoveRange(i, i)
             End If
