@@ -57,6 +57,7 @@ Namespace TERMOLOG.Computi.ComputiCloud
                             isMite = False
                             isQta = False
                             isPrezzo = False
+                            iva = String.Empty
                             If textReader.Name = "Codice" & i.ToString Then textReader.ReadElementString("Codice" & i.ToString)
                             If textReader.Name = "ID" & i.ToString Then textReader.ReadElementString("ID" & i.ToString)
                             If textReader.Name = "Descrizione" & i.ToString Then textReader.ReadElementString("Descrizione" & i.ToString)
@@ -134,6 +135,7 @@ Namespace TERMOLOG.Computi.ComputiCloud
                         isMite = False
                         isQta = False
                         isPrezzo = False
+                        iva = String.Empty
                         If textReader.Name = "Codice" & i.ToString Then textReader.ReadElementString("Codice" & i.ToString)
                         If textReader.Name = "ID" & i.ToString Then textReader.ReadElementString("ID" & i.ToString)
                         If textReader.Name = "Descrizione" & i.ToString Then textReader.ReadElementString("Descrizione" & i.ToString)
