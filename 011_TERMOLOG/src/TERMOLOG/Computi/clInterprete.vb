@@ -79,9 +79,12 @@ Public Class clInterprete
                 If isUnario(sOperando2) Then
 
                     Dim tmp() As String = sOperando2.Split("(")
-                    ' There is no LINK branch here: the text in parentheses always goes through
-                    ' interpretaCodice.
-                    operazioneNumero2 = New clOperazione(clOperazione.operatoreDaStringa(tmp(0)), interpretaCodice(tmp(1).Replace(")", "")), 0)
+                    If clOperazione.operatoreDaStringa(tmp(0)) = clOperazione.E_OPERATORE.LINK Then
+                        'righe del tipo: righe(x) con x = riferimento ad un altra riga
+                        operazioneNumero2 = New clOperazione(clOperazione.E_OPERATORE.LINK, formula.operazioni(CInt(Val(tmp(1).Replace(")", "")) - 1)).risultato, 0)
+                    Else
+                        operazioneNumero2 = New clOperazione(clOperazione.operatoreDaStringa(tmp(0)), interpretaCodice(tmp(1).Replace(")", "")), 0)
+                    End If
                     operazioneNumero2.risolvi()
                     operando2 = operazioneNumero2.risultato
                 Else
@@ -118,8 +121,9 @@ Public Class clInterprete
                 formula.aggiungiOperazione(operazioneProp, True)
             End If
         Catch ex As Exception
-            ' Failures are only written to the console, and the line adds no operation.
+            ' Failures are written to the console and passed on to the caller.
             Console.WriteLine("Errore: " & ex.Message)
+            Throw
         End Try
 
     End Sub
