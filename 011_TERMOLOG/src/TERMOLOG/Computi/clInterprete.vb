@@ -121,9 +121,8 @@ Public Class clInterprete
                 formula.aggiungiOperazione(operazioneProp, True)
             End If
         Catch ex As Exception
-            ' Failures are written to the console and passed on to the caller.
+            ' Failures are only written to the console, and the line adds no operation.
             Console.WriteLine("Errore: " & ex.Message)
-            Throw
         End Try
 
     End Sub

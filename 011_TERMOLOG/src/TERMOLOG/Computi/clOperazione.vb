@@ -59,7 +59,9 @@ Namespace TERMOLOG.Computi
         End Function
 
         Shared Function operatoreDaStringa(ByVal opr As String) As E_OPERATORE
-            ' Matching uses the lowercased text, so "SQRT" and "Riga" also match.
+            ' Matching uses the lowercased text, so "SQRT" and "Riga" also match. Any other text
+            ' gives SOMMA: before "(" (e.g. "qta(x)", or "(x" with no name) it passes the operand
+            ' through.
             Select Case opr.ToLower
                 Case "+" : Return E_OPERATORE.SOMMA
                 Case "-" : Return E_OPERATORE.DIFFERENZA
@@ -67,6 +69,8 @@ Namespace TERMOLOG.Computi
                 Case "/" : Return E_OPERATORE.QUOZIENTE
                 Case "riga" : Return E_OPERATORE.LINK
                 Case "radq", "sqrt" : Return E_OPERATORE.RADQ
+                Case "abs" : Return E_OPERATORE.ABS
+                Case Else : Return E_OPERATORE.SOMMA
             End Select
         End Function
 
