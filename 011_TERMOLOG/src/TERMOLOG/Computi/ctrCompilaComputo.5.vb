@@ -25,7 +25,8 @@ Partial Public Class ctrCompilaComputo
     Private Sub mostraPreventivo(estProd As EstimatesProductJSON, Optional includiVociProtette As Boolean = False)
         ' Any failing statement is skipped and execution continues, so a field that fails to
         ' resolve keeps its initial value instead of aborting the load.
-        On Error Resume Next
+        Dim erroreCaricamento As Boolean = False
+        On Error GoTo gestisciErrore
 
         Dim dictRighe As New SortedDictionary(Of Integer, structRigaComputo)
 
@@ -52,10 +53,13 @@ Partial Public Class ctrCompilaComputo
                     Dim descInt As String = ""
 
                     If estProd.MisurePreventivo.Item(k).ProductId = estProd.ProdottiPreventivo.Item(c).ProjectProductId Then
+                        prod = New Classi.Prodotto
+                        prod.Codice = estProd.ProdottiPreventivo.Item(c).MnemonicId
+                        prod.DescrizioneCompleta = estProd.ProdottiPreventivo(c).CompleteDescription
                         Dim quantità As String = estProd.MisurePreventivo.Item(k).MeasuresQuantity
                         Dim ID As String = estProd.MisurePreventivo.Item(k).MnemonicId
-                        ' IVA is overwritten by each matching measure, so the rows of one product
-                        ' share the VAT of the last measure read.
+                        ' IVA is taken from each matching measure, and each row has its own
+                        ' product object.
                         prod.IVA = estProd.MisurePreventivo.Item(k).VatPerc
                         Dim idMisura As String = estProd.MisurePreventivo.Item(k).EstimateMeasurementId
 
@@ -184,7 +188,7 @@ Partial Public Class ctrCompilaComputo
                         End If
                         ' Val keeps only the leading digits of the measure ID, and a non-numeric
                         ' ID gives 0. Two measures with the same numeric ID collide here: Add
-                        ' throws, On Error Resume Next skips the line, and only the first row is
+                        ' throws, the error handler skips the line, and only the first row is
                         ' kept.
                         dictRighe.Add(Val(ID), riga1)
                     End If
@@ -215,6 +219,13 @@ Partial Public Class ctrCompilaComputo
                 MsgBox("Il computo presente sul cloud non contiene voci", MsgBoxStyle.Information, "Attenzione")
             End If
         End If
+        If erroreCaricamento AndAlso Not noUI Then
+            MsgBox("Il computo non è stato caricato completamente", MsgBoxStyle.Exclamation, "Attenzione")
+        End If
+        Exit Sub
+gestisciErrore:
+        erroreCaricamento = True
+        Resume Next
     End Sub
 
 #End Region
