@@ -195,9 +195,9 @@ Partial Public Class ctrCompilaComputo
     End Function
 
     Private Sub foglio_CurrentCellErrorMessage(ByVal sender As Object, ByVal e As GridCurrentCellErrorMessageEventArgs) Handles grigliaComputi.CurrentCellErrorMessage
-        ' Cancels the grid's own message for columns 4 and 5. The replacement is shown only when
+        ' Cancels the grid's own message for columns 6 and 7. The replacement is shown only when
         ' noUI is False.
-        If grigliaComputi.CurrentCell.ColIndex = 4 OrElse grigliaComputi.CurrentCell.ColIndex = 5 Then
+        If grigliaComputi.CurrentCell.ColIndex = 6 OrElse grigliaComputi.CurrentCell.ColIndex = 7 Then
             e.Cancel = True
             If Not noUI Then
                 MsgBox("E' necessario inserire un valore numerico", MsgBoxStyle.Information, "TERMOLOG")
@@ -240,6 +240,7 @@ Partial Public Class ctrCompilaComputo
         Dim MyFile As System.IO.StreamReader
         ' Open the file by using File class object myfile
         MyFile = My.Computer.FileSystem.OpenTextFileReader(fileTXT)
+        Try
 
         Do While (MyFile.Peek <> -1)
             ColDati = (MyFile.ReadLine()).Split("|")
@@ -250,6 +251,9 @@ Partial Public Class ctrCompilaComputo
             miteQtà.Add(ColDati(4))
 
         Loop
+        Finally
+            MyFile.Close()
+        End Try
 
     End Sub
 
@@ -284,6 +288,7 @@ Partial Public Class ctrCompilaComputo
             Dim MyFile As System.IO.StreamReader
 
             MyFile = My.Computer.FileSystem.OpenTextFileReader(fileTXT)
+            Try
 
             Do While (MyFile.Peek <> -1)
                 ColDati = (MyFile.ReadLine()).Split("|")
@@ -294,6 +299,9 @@ Partial Public Class ctrCompilaComputo
                 ListaFormula.Add(ColDati(4))
 
             Loop
+            Finally
+                MyFile.Close()
+            End Try
 
 
             clCPM.RicaricaListini()
