@@ -159,7 +159,7 @@ Partial Public Class ctrCompilaComputo
             For i = 0 To values.Count - 1
                 ' Dictionary 0 holds unit items, 1 category items and 2 bonus items, keyed by
                 ' MnemonicId with Description as the value.
-                If plistaRagg(0).ContainsKey(values.Values.CustomProperty.Values(i).id) = False Then
+                If plistaRagg(0).ContainsKey(values.Values.CustomProperty.Values(i).MnemonicId) = False Then
                     plistaRagg(0).Add(values.Values.CustomProperty.Values(i).MnemonicId, values.Values.CustomProperty.Values(i).Description)
                 End If
             Next
@@ -169,7 +169,7 @@ Partial Public Class ctrCompilaComputo
         values = t.GetItemsRaggruppatore(idCategoria)
         If Not IsNothing(values) Then
             For i = 0 To values.Count - 1
-                If plistaRagg(1).ContainsKey(values.Values.CustomProperty.Values(i).id) = False Then
+                If plistaRagg(1).ContainsKey(values.Values.CustomProperty.Values(i).MnemonicId) = False Then
                     plistaRagg(1).Add(values.Values.CustomProperty.Values(i).MnemonicId, values.Values.CustomProperty.Values(i).Description)
                 End If
             Next
@@ -178,7 +178,7 @@ Partial Public Class ctrCompilaComputo
         values = t.GetItemsRaggruppatore(idBonus)
         If Not IsNothing(values) Then
             For i = 0 To values.Count - 1
-                If plistaRagg(2).ContainsKey(values.Values.CustomProperty.Values(i).id) = False Then
+                If plistaRagg(2).ContainsKey(values.Values.CustomProperty.Values(i).MnemonicId) = False Then
                     plistaRagg(2).Add(values.Values.CustomProperty.Values(i).MnemonicId, values.Values.CustomProperty.Values(i).Description)
                 End If
             Next
