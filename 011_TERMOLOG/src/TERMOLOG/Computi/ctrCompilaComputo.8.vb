@@ -262,7 +262,7 @@ Partial Public Class ctrCompilaComputo
             If fileDialogGo.ShowDialog = DialogResult.OK Then
 
                 Dim lista As List(Of String) = New List(Of String)
-                Dim objReader As StreamReader = My.Computer.FileSystem.OpenTextFileReader(fileDialogGo.FileName)
+                Using objReader As StreamReader = My.Computer.FileSystem.OpenTextFileReader(fileDialogGo.FileName)
                 Do While objReader.Peek() <> -1
                     ' The first line is the price-list code and every later line is a data row. On
                     ' an empty file codiceListino stays Nothing, and generaXLSX then fails on its
@@ -274,6 +274,7 @@ Partial Public Class ctrCompilaComputo
                     End If
                     intCounter += 1
                 Loop
+                End Using
 
                 Dim fileDialog As New SaveFileDialog
                 fileDialog.InitialDirectory = FileIO.SpecialDirectories.MyDocuments
@@ -327,6 +328,7 @@ Partial Public Class ctrCompilaComputo
 
             Dim listini As New List(Of LOGICAL_STR_TeamSystem.CPM.Classi.Prodotti)
             Dim vociListino As LOGICAL_STR_TeamSystem.CPM.Classi.Prodotti
+            Dim salvato As Boolean = False
 
 
             For ndx = 0 To listiniCpm.Count - 1
@@ -371,10 +373,10 @@ Partial Public Class ctrCompilaComputo
                                     serramento = key.Value
                                 End If
 
-                                ' This is a plain substring test on the uppercased key. For
-                                ' fixture code "F1", both "F1.01" and "F10" become installation
-                                ' items, but "F1" itself does not.
-                                If key.Key.ToUpper <> rigo.ToUpper AndAlso key.Key.Contains(rigo.ToUpper) Then
+                                ' Installation items are the keys that start with the fixture
+                                ' code followed by ".". For fixture code "F1", "F1.01" is one,
+                                ' while "F10" and "F1" itself are not.
+                                If key.Key.ToUpper <> rigo.ToUpper AndAlso key.Key.StartsWith(rigo.ToUpper & ".") Then
                                     listaMontaggio.Add(key.Value)
                                 End If
 
@@ -417,14 +419,17 @@ Partial Public Class ctrCompilaComputo
                         Next
 
                         workbook.SaveAs(percorsoDestinazione)
+                        salvato = True
                     End Using
                     Exit For
                 End If
             Next
 
             Me.lblCaricamento.Visible = False
-            If Not noUI Then
+            If Not noUI AndAlso salvato Then
                 MsgBox("File XLSX generato! " & percorsoDestinazione, MsgBoxStyle.Information, "TERMOLOG")
+            ElseIf Not noUI Then
+                MsgBox("Listino " & codiceListino & " non trovato: nessun file generato.", MsgBoxStyle.Exclamation, "TERMOLOG")
             End If
 
         Catch ex As Exception
@@ -442,14 +447,13 @@ Partial Public Class ctrCompilaComputo
         Dim numberDigits As Integer = 0 'Used for parsing all digits in the number.
         Dim Base26 As String = "" 'Return variable.
 
-        ' Walks powers of 26 from high to low and subtracts one power on each hit. For 1 to 25
-        ' this gives a single letter, 1 → "A", 2 → "B"; 0 gives "".
-        For numberDigits = 10 To 0 Step -1
-            If ToConvert >= Math.Pow(26, numberDigits) Then
-                Base26 &= Chr(ToConvert \ Math.Pow(26, numberDigits) + 64)
-                ToConvert -= Math.Pow(26, numberDigits)
-            End If
-        Next
+        ' Builds the letters from the lowest digit up, with "A" = 1 up to "Z" = 26 and the highest
+        ' digit first: 1 → "A", 26 → "Z", 27 → "AA"; 0 gives "".
+        Do While ToConvert > 0
+            ToConvert -= 1
+            Base26 = Chr(ToConvert Mod 26 + 65) & Base26
+            ToConvert \= 26
+        Loop
 
         Return Base26
 
