@@ -124,6 +124,20 @@ Public Class ctrQTO
                 chkAltezza.Checked = True
 
             Case Computi.clQTO.E_QTO.Utente
+                ' With no breakdown (all four factors 0) the whole value goes into Simili and the
+                ' other factors are 1, as the upload to the cloud does for a row without one; zero
+                ' factors would give the row a quantity of 0 there.
+                If simili = 0 AndAlso larghezza = 0 AndAlso altezza = 0 AndAlso lunghezza = 0 Then
+                    simili = valore
+                    larghezza = 1
+                    altezza = 1
+                    lunghezza = 1
+                End If
+                txt_Utente_Simili.Value = simili
+                txt_Utente_Larghezza.Value = larghezza
+                txt_Utente_Altezza.Value = altezza
+                txt_Utente_Lunghezza.Value = lunghezza
+
                 txtValoreUtente.Value = valore
                 chkUtente.Checked = True
 
@@ -134,11 +148,6 @@ Public Class ctrQTO
                     txtValoreUtente.Value = simili * larghezza * altezza * lunghezza
 
                 End If
-
-                txt_Utente_Simili.Value = simili
-                txt_Utente_Larghezza.Value = larghezza
-                txt_Utente_Altezza.Value = altezza
-                txt_Utente_Lunghezza.Value = lunghezza
 
             ' Selects the user option but leaves the four factor fields as they are.
             Case Computi.clQTO.E_QTO.NonAssegnato
