@@ -72,16 +72,18 @@ Public Class frmQTOTest
 		' plain per-property totals get built.
 		Dim nomeFileGUID As Object = Path.Combine(pFolderTemp, "QTOGUID_" & pGUIDIntervento & ".txt")
 		If File.Exists(nomeFileGUID) Then
-			Dim sr_GUID As StreamReader = My.Computer.FileSystem.OpenTextFileReader(nomeFileGUID)
+			Using sr_GUID As StreamReader = My.Computer.FileSystem.OpenTextFileReader(nomeFileGUID)
 			While sr_GUID.Peek <> -1
 				Dim line_GUID As String = sr_GUID.ReadLine()
 				listaGUIDStruttureIntervento.Add(line_GUID)
 			End While
+			End Using
 		End If
 
 
 		If File.Exists(nomeFileQTO) Then
 			Dim sr As StreamReader = My.Computer.FileSystem.OpenTextFileReader(nomeFileQTO)
+			Try
 			Dim line As String
 
 			While sr.Peek <> -1
@@ -154,14 +156,14 @@ Public Class frmQTOTest
 				Dim items_intervento_raggruppamenti As String() = items(1).Split(New Char() {"#"})
 				If listaGUIDStruttureIntervento.Contains(items_intervento_raggruppamenti(0)) Then
 
-					' Continue While also skips the _intervento sum below. Only the first line of
-					' each distinct key adds to it.
-					If listaGUIDStruttureElaborate.Contains(items(1)) Then
-						Continue While
+					' Groupings are processed only on the first line of each distinct key. Every
+					' line still adds to the _intervento sum below.
+					Dim primaRigaChiave As Boolean = Not listaGUIDStruttureElaborate.Contains(items(1))
+					If primaRigaChiave Then
+						listaGUIDStruttureElaborate.Add(items(1))
 					End If
-					listaGUIDStruttureElaborate.Add(items(1))
 
-					If items_intervento_raggruppamenti.Length > 1 Then
+					If primaRigaChiave AndAlso items_intervento_raggruppamenti.Length > 1 Then
 
 						Dim items_raggruppamenti As String() = items_intervento_raggruppamenti(1).Split(New Char() {"&"})
 						' Each grouping id is tried as a door first, then as a window. An id
@@ -289,7 +291,9 @@ Public Class frmQTOTest
 			' line already produced the property "numero_balconi".
 			dizionarioProprietà.Add("Numero_Balconi".ToLower(), pdictBalconi.Count)
 
+			Finally
 			sr.Close()
+			End Try
 
 			listaGUIDStruttureElaborate.Clear()
 			pdictPareti.Clear()
