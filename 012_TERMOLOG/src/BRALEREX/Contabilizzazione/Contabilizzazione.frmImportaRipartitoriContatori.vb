@@ -127,7 +127,7 @@ Public Class frmImportaRipartitoriContatori
         On Error Resume Next
         ' Index 0 is the "-" entry added first in Importa_XLS_CSV, meaning no column. The end
         ' reading and the device code are the only required columns.
-        If cmbLetturaL2.SelectedIndex = 0 Or cmbRip.SelectedIndex = 0 Then
+        If cmbLetturaL2.SelectedIndex <= 0 Or cmbRip.SelectedIndex <= 0 Then
             MsgBox("Seleziona le colonne necessarie all'importazione", MsgBoxStyle.Information, "Attenzione")
             Return False
         End If
@@ -358,7 +358,7 @@ Public Class frmImportaRipartitoriContatori
 
             ' A non-empty header in row 1 replaces the generated letter name.
             If gridRipartitore(1, j + 1).Text <> "" Then
-                ita = gridRipartitore(1, j + 1).Text
+                ita = gridRipartitore(1, j + 1).Text.Trim
             End If
 
             If testo = ita Then
@@ -389,6 +389,7 @@ Public Class frmImportaRipartitoriContatori
             If pNomeFile.ToLower.EndsWith(".csv") Then
                 Dim k As Integer = 1
                 gridRipartitore.RowCount = 0
+                gridRipartitore.ColCount = 0
                 ' CSV files are split on semicolons and decoded with the system default code page.
                 ' Row 1 of the grid receives the first line of the file.
                 Dim delimiter As String = ";"
@@ -396,9 +397,11 @@ Public Class frmImportaRipartitoriContatori
                     MyReader.SetDelimiters(delimiter)
                     Dim currentRow As String()
                     While Not MyReader.EndOfData
+                        currentRow = Nothing
                         currentRow = MyReader.ReadFields
+                        If currentRow Is Nothing Then Continue While
                         gridRipartitore.RowCount += 1
-                        gridRipartitore.ColCount = currentRow.Length
+                        gridRipartitore.ColCount = Math.Max(gridRipartitore.ColCount, currentRow.Length)
                         For n As Integer = 1 To currentRow.Length
                             gridRipartitore(k, n).Text = currentRow(n - 1)
                         Next
