@@ -52,6 +52,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
             gridFabbisogniEdificio2018(i, 5).Text = s.fhinvtab.ToString
             pModificato = True
         End If
+        s.Dispose()
     End Sub
 
     ''' <summary>
@@ -80,6 +81,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
                                          New Rectangle(r.Right - 2, r.Y, 2, r.Height), _
                                          New Rectangle(r.X, r.Bottom - 2, r.Width, 2)}
                 .FillRectangles(b, r2)
+                b.Dispose()
             End With
             e.Cancel = True
         End If
@@ -136,6 +138,7 @@ Public Class ctrContabilizzazione_Contabilizzazione
                 ' 0.
                 gridFabbisogniEdificio2018(e.RowIndex, 4).Text = listaProspetto7(0)
                 gridFabbisogniEdificio2018(e.RowIndex, 4).Tag = 0
+                gridFabbisogniEdificio2018(e.RowIndex, 5).Text = CStr(Edificio.GetFxInvTab(0))
             Else
                 MettiNiente(e.RowIndex)
             End If
