@@ -46,7 +46,7 @@ Public Class ctrStagione_Vettori
         ' Paste is accepted only into the readings (4, 5, 6) and Spesa (8). Every row is then
         ' recalculated.
         If e.ColIndex = 4 Or e.ColIndex = 5 Or e.ColIndex = 6 Or e.ColIndex = 8 Then
-            Calcola()
+            BeginInvoke(New MethodInvoker(Sub() Calcola()))
         Else
             e.Cancel = True
         End If
@@ -304,6 +304,15 @@ Public Class ctrStagione_Vettori
     End Function
     Private Function Controlla()
         On Error Resume Next
+        For ray As Integer = 1 To gridContVettori.RowCount
+            For Each col As E_COLONNA In {E_COLONNA.LetturaIni, E_COLONNA.LetturaFin, E_COLONNA.LetturaAgg, E_COLONNA.Spesa}
+                If Not IsNumeric(gridContVettori(ray, col).Text) Then
+                    MsgBox("Le letture e la spesa devono essere numeriche", MsgBoxStyle.Information, "Attenzione")
+                    gridContVettori.CurrentCell.MoveTo(ray, col)
+                    Return False
+                End If
+            Next
+        Next
         Return True
     End Function
     Public Sub SetFocus()
@@ -340,8 +349,8 @@ Public Class ctrStagione_Vettori
             gridContVettori(ray, E_COLONNA.Consumo).CellValue = qct
             nSpesa = gridContVettori(ray, E_COLONNA.Spesa).Text
             ' Unit cost = spending / consumption. For example, 1400 / 700 = 2. With no spending
-            ' the cost is 0. The qct variable is reused to hold the cost.
-            If Not nSpesa = 0 Then
+            ' or no consumption the cost is 0. The qct variable is reused to hold the cost.
+            If Not nSpesa = 0 AndAlso Not qct = 0 Then
                 qct = nSpesa / qct
             Else
                 qct = 0
@@ -364,13 +373,14 @@ Public Class ctrStagione_Vettori
             ' Saves the grid first, because Mostra reloads it from the season after the dialog and
             ' would otherwise discard edits.
             Registra()
-            Dim frmStagione As New frmStagione
-            frmStagione.Come = frmStagione.E_COMe.Vettore
-            frmStagione.Oggetto = Vettore
-            If frmStagione.ShowDialog = DialogResult.OK Then
-                ' The grid is reloaded only when the dialog is confirmed.
-                Mostra()
-            End If
+            Using frmStagione As New frmStagione
+                frmStagione.Come = frmStagione.E_COMe.Vettore
+                frmStagione.Oggetto = Vettore
+                If frmStagione.ShowDialog = DialogResult.OK Then
+                    ' The grid is reloaded only when the dialog is confirmed.
+                    Mostra()
+                End If
+            End Using
         End If
     End Sub
 
