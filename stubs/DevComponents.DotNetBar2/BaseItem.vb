@@ -11,10 +11,11 @@ Namespace DevComponents.DotNetBar
         Public Property Name As String
         Public Property Tooltip As String
 
-        ' the control that shows the item redraws it when its text or visibility is set later
+        ' the control that shows the item redraws it when its text, visibility or enabled state is set later
         Friend Event Cambiato As EventHandler
         Private _text As String
         Private _visible As Boolean = True
+        Private _enabled As Boolean = True
 
         Public Property Text As String
             Get
@@ -35,7 +36,15 @@ Namespace DevComponents.DotNetBar
                 RaiseEvent Cambiato(Me, EventArgs.Empty)
             End Set
         End Property
-        Public Property Enabled As Boolean = True
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value
+                RaiseEvent Cambiato(Me, EventArgs.Empty)
+            End Set
+        End Property
         Public Property GlobalItem As Boolean
         Public Property Tag As Object
         Public ReadOnly Property SubItems As New SubItemsCollection()

@@ -135,7 +135,7 @@ Namespace DevComponents.DotNetBar
             AddHandler item.Cambiato, AddressOf ItemCambiato
         End Sub
 
-        ' the control shown for each item follows the item's text and visibility set later
+        ' the control shown for each item follows the item's text, visibility and enabled state set later
         Private ReadOnly mostrati As New Dictionary(Of BaseItem, System.Windows.Forms.Control)
 
         Private Sub ItemCambiato(sender As Object, e As EventArgs)
@@ -143,6 +143,7 @@ Namespace DevComponents.DotNetBar
             Dim c As System.Windows.Forms.Control = Nothing
             If Not mostrati.TryGetValue(item, c) Then Return
             c.Visible = item.Visible
+            c.Enabled = item.Enabled
             If c.Tag Is item Then c.Text = If(TypeOf c Is System.Windows.Forms.Button, item.Didascalia(), item.Text)
         End Sub
     End Class

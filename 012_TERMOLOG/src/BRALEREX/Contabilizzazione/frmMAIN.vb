@@ -298,10 +298,11 @@ Partial Public Class frmMAIN
         ' container is laid out once instead of at each visibility change.
         SplitContainerMain.SuspendLayout()
         SpegniTuttiIPannelli()
-        ' Season print, bill and export are enabled for every node, not only for results nodes.
+        ' Season print and bill are enabled for every node: they recalculate the selected season
+        ' themselves. Export writes the shown results grid, so only the results nodes enable it.
         btnStagioni_Stampa.Enabled = True
         btnStagioni_Bolletta.Enabled = True
-        btnStagioni_Esporta.Enabled = True
+        btnStagioni_Esporta.Enabled = False
         Select Case cosa
             Case E_LIVELLO.CONDOMINIO
                 CtrCondominio1.New_Load()
