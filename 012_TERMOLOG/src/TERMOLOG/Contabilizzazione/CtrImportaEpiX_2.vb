@@ -397,8 +397,8 @@ Public Class ctrImportaEpiX_2
 
             ' la normativa deve coincidere con e tabelle del condominio di appoggio
 
-            Globale.ilCondo.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.UNI_TS_11300
             Dim normativaCorrente As Archivi.Contabilizzazione.Condominio.E_NORMATIVA = Globale.ilCondo.Normativa
+            Globale.ilCondo.Normativa = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.UNI_TS_11300
             Dim normativaNuova As Archivi.Contabilizzazione.Condominio.E_NORMATIVA = Archivi.Contabilizzazione.Condominio.E_NORMATIVA.UNI_TS_11300
             If normativaCorrente <> normativaNuova Then
                 For Each ed As Archivi.Contabilizzazione.Edificio In Globale.ilCondo.Edifici
@@ -978,7 +978,7 @@ Public Class ctrImportaEpiX_2
 
                         'ricavo il combusitbile ad esso afferente
                         Dim leggoCombustibile As New Archivi.clCombustibile
-                        leggoCombustibile.readFromDB(fabbricato.CentraliTermiche(nCT).generatori_XML(0).Combustibile, Nothing)
+                        leggoCombustibile.readFromDB(fabbricato.CentraliTermiche(nCT).generatori_XML(nG).Combustibile, Nothing)
 
                         ' A fuel not found in the database leaves the generator without a carrier
                         ' and without the GUID from the file.
