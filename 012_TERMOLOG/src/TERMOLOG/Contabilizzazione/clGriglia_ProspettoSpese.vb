@@ -253,16 +253,23 @@ Public Class clGriglia_ProspettoSpese
 
         IntestazioneLegenda()
 
-        If Condominio.Contabilizzazione.DatiGenerali.ServizioH Then
+        Dim dato As RipartizioneSpese_DatiGenerali
+        If IsStagione Then
+            dato = Stagione.DatiGenerali
+        Else
+            dato = Condominio.Contabilizzazione.DatiGenerali
+        End If
+
+        If dato.ServizioH Then
             RigaLegenda("H", "Servizio di climatizzazione invernale")
         End If
-        If Condominio.Contabilizzazione.DatiGenerali.ServizioW Then
+        If dato.ServizioW Then
             RigaLegenda("W", "Servizio di produzione di acqua calda sanitaria")
         End If
-        If Condominio.Contabilizzazione.DatiGenerali.ServizioC Then
+        If dato.ServizioC Then
             RigaLegenda("C", "Servizio di climatizzazione estiva")
         End If
-        If Condominio.Contabilizzazione.DatiGenerali.ServizioV Then
+        If dato.ServizioV Then
             RigaLegenda("V", "Servizio di ventilazione")
         End If
 
