@@ -293,9 +293,13 @@ Namespace TERMOLOG.Contabilizzazione
       dictVettori.Clear()
       For Each vet In Condominio.Contabilizzazione.VettoriEnergetici
         Dim chiave As String = String.Format("{0} [{1}]", vet.Nome, vet.GetUM())
-        ' The key is name plus unit, so two vectors sharing both collide here. Add then fails and
-        ' the error is skipped, and the next lines append to the list already stored under that
-        ' key. The row keeps showing the first vector's values.
+        ' The key is name plus unit. A vector sharing both with an earlier one gets a sequence
+        ' number appended, so each vector keeps its own row and its own values.
+        Dim nDup As Integer = 1
+        Do While dictVettori.ContainsKey(chiave)
+          nDup += 1
+          chiave = String.Format("{0} [{1}] ({2})", vet.Nome, vet.GetUM(), nDup)
+        Loop
         dictVettori.Add(chiave, New Generic.List(Of Double))
         dictVettori.Item(chiave).Add(vet.ConsumoH)
         dictVettori.Item(chiave).Add(vet.Qve_cli)
