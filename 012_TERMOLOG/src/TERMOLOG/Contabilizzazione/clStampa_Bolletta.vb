@@ -477,14 +477,14 @@ Public Class clStampa_Bolletta
         ' order in which the columns were added.
         ds_Grouping.Tables("p_Generale0").Rows.Add(New Object() {
                                                              Me.Condo.Nome _
-                                                        , Me.Condo.Città.Indirizzo _
-                                                        , Me.Condo.Città.CAP _
-                                                        , Me.Condo.Città.Nome _
-                                                        , Condo.Città.Provincia _
+                                                        , Me.Condo.Città?.Indirizzo _
+                                                        , Me.Condo.Città?.CAP _
+                                                        , Me.Condo.Città?.Nome _
+                                                        , Condo.Città?.Provincia _
                                                         , AnagraficaStudio.Studio.Nome _
                                                         , AnagraficaStudio.Studio.indirizzo_studio _
-                                                        , AnagraficaStudio.Studio.Comune_Studio.Nome _
-                                                        , AnagraficaStudio.Studio.Comune_Studio.Provincia _
+                                                        , AnagraficaStudio.Studio.Comune_Studio?.Nome _
+                                                        , AnagraficaStudio.Studio.Comune_Studio?.Provincia _
                                                         , AnagraficaStudio.Studio.cap_studio _
                                                         , AnagraficaStudio.Studio.tel_studio _
                                                         , AnagraficaStudio.Studio.email _
@@ -700,39 +700,39 @@ Public Class clStampa_Bolletta
         ' later field on the bill shifts by one.
         ds_Grouping.Tables("p_Generale1").Rows.Add(New Object() {
                                                              Condo.Nome _
-                                                           , Condo.Città.Indirizzo _
-                                                           , Condo.Città.Nome _
-                                                           , Condo.Città.Provincia _
-                                                           , Condo.Città.CAP _
+                                                           , Condo.Città?.Indirizzo _
+                                                           , Condo.Città?.Nome _
+                                                           , Condo.Città?.Provincia _
+                                                           , Condo.Città?.CAP _
                                                            , Condo.CodiceFiscale _
-                                                           , Condo.Amministratore.Nome _
-                                                           , Condo.Amministratore.Cognome _
-                                                           , Condo.Amministratore.RagioneSociale _
-                                                           , Condo.Amministratore.indirizzo_abitazione _
-                                                           , Condo.Amministratore.citta_abitazione _
-                                                           , Condo.Amministratore.prov_abitazione _
-                                                           , Condo.Amministratore.tel_abitazione _
-                                                           , Condo.Amministratore.email _
+                                                           , Condo.Amministratore?.Nome _
+                                                           , Condo.Amministratore?.Cognome _
+                                                           , Condo.Amministratore?.RagioneSociale _
+                                                           , Condo.Amministratore?.indirizzo_abitazione _
+                                                           , Condo.Amministratore?.citta_abitazione _
+                                                           , Condo.Amministratore?.prov_abitazione _
+                                                           , Condo.Amministratore?.tel_abitazione _
+                                                           , Condo.Amministratore?.email _
                                                            , AnagraficaStudio.Studio.Nome _
                                                            , AnagraficaStudio.Studio.indirizzo_studio _
-                                                           , AnagraficaStudio.Studio.Comune_Studio.Nome _
-                                                           , AnagraficaStudio.Studio.Comune_Studio.Provincia _
+                                                           , AnagraficaStudio.Studio.Comune_Studio?.Nome _
+                                                           , AnagraficaStudio.Studio.Comune_Studio?.Provincia _
                                                            , AnagraficaStudio.Studio.cap_studio _
                                                            , AnagraficaStudio.Studio.tel_studio _
                                                            , AnagraficaStudio.Studio.email _
                                                            , edificio.Nome _
-                                                           , edificio.Città.Indirizzo _
+                                                           , edificio.Città?.Indirizzo _
                                                            , pStagione.ToString _
                                                            , ui.Nome _
                                                            , ui.Interno _
                                                            , ui.Piano _
                                                            , ui.Scala _
-                                                           , ui.Occupante.Nome _
-                                                           , ui.Occupante.Cognome _
-                                                           , ui.Occupante.indirizzo_abitazione _
-                                                           , ui.Occupante.cap_abitazione _
-                                                           , ui.Occupante.citta_abitazione _
-                                                           , ui.Occupante.prov_abitazione _
+                                                           , ui.Occupante?.Nome _
+                                                           , ui.Occupante?.Cognome _
+                                                           , ui.Occupante?.indirizzo_abitazione _
+                                                           , ui.Occupante?.cap_abitazione _
+                                                           , ui.Occupante?.citta_abitazione _
+                                                           , ui.Occupante?.prov_abitazione _
                                                            , pStagione.DataInizio.ToShortDateString _
                                                            , pStagione.DataFine.ToShortDateString _
                                                            , ur_t _
