@@ -162,7 +162,7 @@ Public Class clStampa_Preventivo
 
         ' A new portrait section closes the landscape part, so the chapters that follow are not
         ' printed landscape.
-        TxText.Sections.Add(TXTextControl.SectionBreakKind.BeginAtNewLine)
+        TxText.Sections.Add(TXTextControl.SectionBreakKind.BeginAtNewPage)
         TxText.Sections(TxText.Sections.Count).Format.Landscape = False
 
     End Sub
