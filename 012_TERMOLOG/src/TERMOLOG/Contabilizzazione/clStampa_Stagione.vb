@@ -180,9 +180,9 @@ Namespace TERMOLOG.Contabilizzazione
                     End Select
                 End If
             Next
-            ' Back to portrait for the chapters that follow; this break begins at a new line, not
-            ' a new page.
-            TxText.Sections.Add(SectionBreakKind.BeginAtNewLine)
+            ' Back to portrait for the chapters that follow; the page format changes only with a
+            ' section that begins at a new page.
+            TxText.Sections.Add(SectionBreakKind.BeginAtNewPage)
             TxText.Sections(TxText.Sections.Count).Format.Landscape = False
         End Sub
         ''' <summary>
@@ -1091,7 +1091,7 @@ Namespace TERMOLOG.Contabilizzazione
             Dim posIniz As Integer
             Dim tabella As Table
             Dim I As Integer
-            Dim x_qh_ui_cli As Integer
+            Dim x_qh_ui_cli As Double
             Dim utotali As Integer
             Dim row As Integer
             Dim U As Integer
@@ -1141,12 +1141,12 @@ Namespace TERMOLOG.Contabilizzazione
                             tabella = TxText.Tables.GetItem()
 
                             ''aggiungo le righe per le UI
+                            utotali = utotali + 1
                             If utotali > 1 Then
-                                ' One row is added for TOTALI, only when there is more than one
-                                ' unit. Example: 4 units become 5, so 4 rows are added after row 3
-                                ' and TOTALI goes to row 7. With exactly one unit no row is added,
-                                ' the unit sits in row 3 and TOTALI is written to row 4.
-                                utotali = utotali + 1
+                                ' One row is added for TOTALI. Example: 4 units become 5, so 4
+                                ' rows are added after row 3 and TOTALI goes to row 7. With
+                                ' exactly one unit one row is added, the unit sits in row 3 and
+                                ' TOTALI is written to row 4.
                                 tabella.Rows.Add(TableAddPosition.After, utotali - 1)
                             End If
 
@@ -1200,9 +1200,9 @@ Namespace TERMOLOG.Contabilizzazione
                                         For Each rip As Radiatore In amb.Radiatori
                                             ' Per radiator the value added is L2 - L1 + L2N.
                                             ' Example: L1 120, L2 450, L2N 30 adds 360.
-                                            ' x_qh_ui_cli is an Integer, so if the readings carry
-                                            ' fractions each addition is rounded to a whole
-                                            ' number, halves to even.
+                                            ' x_qh_ui_cli is a Double, so fractional readings are
+                                            ' summed as they are; only the printed value is
+                                            ' shown without decimals.
                                             x_qh_ui_cli += rip.LetturaRipartitori.L2 - rip.LetturaRipartitori.L1 + rip.LetturaRipartitori.L2N
                                         Next
                                     Next
