@@ -137,7 +137,7 @@ Public Class clStampa_Termoregolazione
                                     ' Riser rows merge from column 2, leaving column 1 empty under
                                     ' the building row.
                                     txText.Selection.Start = tabella.Cells.GetItem(n, 2).Start - 1
-                                    txText.Selection.Length = tabella.Cells.GetItem(n, 11).Start - tabella.Cells.GetItem(n, 2).Start + tabella.Cells.GetItem(n, 11).Length
+                                    txText.Selection.Length = tabella.Cells.GetItem(n, 11).Start - tabella.Cells.GetItem(n, 2).Start + tabella.Cells.GetItem(n, 11).Length + 1
                                     tabella.MergeCells()
 
                                     n += 1
