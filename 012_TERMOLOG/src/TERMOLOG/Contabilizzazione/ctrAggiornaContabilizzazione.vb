@@ -89,8 +89,10 @@ Public Class ctrAggiornaContabilizzazione
 
         If openFile.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtNomeFileContab.Text = openFile.FileName
+            openFile.Dispose()
             Return True
         Else
+            openFile.Dispose()
             Return False
         End If
 
