@@ -267,8 +267,9 @@ Namespace TERMOLOG.Contabilizzazione
 
         Private Sub txtFind_KeyDown(sender As Object, e As KeyEventArgs) Handles txtFind.KeyDown
             If e.KeyCode = Keys.Enter Then
-                ' Enter rebuilds with the current search text. AggiornaFast is not called here.
+                ' Enter rebuilds with the current search text, then shows only the root for Modo.
                 Aggiorna()
+                AggiornaFast()
             End If
         End Sub
 
@@ -450,7 +451,7 @@ Namespace TERMOLOG.Contabilizzazione
                         node_Li.Style = New DevComponents.DotNetBar.ElementStyle
                         node_Li.Style.BackColor = Color.Yellow
                         node_Li.StyleSelected = New DevComponents.DotNetBar.ElementStyle
-                        node_Li.Style.BackColor = Color.Yellow
+                        node_Li.StyleSelected.BackColor = Color.Yellow
                         If Trovato = False Then
                             ' Only the first match in depth-first order is selected, and this
                             ' assignment raises AfterNodeSelect and so NodeSelected for it.
@@ -464,7 +465,7 @@ Namespace TERMOLOG.Contabilizzazione
                                 node_Li2.Style = New DevComponents.DotNetBar.ElementStyle
                                 node_Li2.Style.BackColor = Color.Yellow
                                 node_Li2.StyleSelected = New DevComponents.DotNetBar.ElementStyle
-                                node_Li2.Style.BackColor = Color.Yellow
+                                node_Li2.StyleSelected.BackColor = Color.Yellow
                                 If Trovato = False Then
                                     Me.AdvTree1.SelectedNode = node_Li2
                                     Trovato = True
@@ -476,7 +477,7 @@ Namespace TERMOLOG.Contabilizzazione
                                         node_Li3.Style = New DevComponents.DotNetBar.ElementStyle
                                         node_Li3.Style.BackColor = Color.Yellow
                                         node_Li3.StyleSelected = New DevComponents.DotNetBar.ElementStyle
-                                        node_Li3.Style.BackColor = Color.Yellow
+                                        node_Li3.StyleSelected.BackColor = Color.Yellow
                                         If Trovato = False Then
                                             Me.AdvTree1.SelectedNode = node_Li3
                                             Trovato = True
@@ -488,7 +489,7 @@ Namespace TERMOLOG.Contabilizzazione
                                                 node_Li4.Style = New DevComponents.DotNetBar.ElementStyle
                                                 node_Li4.Style.BackColor = Color.Yellow
                                                 node_Li4.StyleSelected = New DevComponents.DotNetBar.ElementStyle
-                                                node_Li4.Style.BackColor = Color.Yellow
+                                                node_Li4.StyleSelected.BackColor = Color.Yellow
                                                 If Trovato = False Then
                                                     Me.AdvTree1.SelectedNode = node_Li4
                                                     Trovato = True
@@ -500,7 +501,7 @@ Namespace TERMOLOG.Contabilizzazione
                                                         node_Li5.Style = New DevComponents.DotNetBar.ElementStyle
                                                         node_Li5.Style.BackColor = Color.Yellow
                                                         node_Li5.StyleSelected = New DevComponents.DotNetBar.ElementStyle
-                                                        node_Li5.Style.BackColor = Color.Yellow
+                                                        node_Li5.StyleSelected.BackColor = Color.Yellow
                                                         If Trovato = False Then
                                                             Me.AdvTree1.SelectedNode = node_Li5
                                                             Trovato = True
@@ -1312,7 +1313,7 @@ Namespace TERMOLOG.Contabilizzazione
                 nGen.Tooltip = Vettore.Nome
             Else
                 nGen.Image = My.Resources.Resources.warning_16
-                nGen.Tooltip = Vettore.Nome
+                nGen.Tooltip = Vettore.Warning
             End If
             nGen.Style = New DevComponents.DotNetBar.ElementStyle
             nGen.FullRowBackground = True
@@ -1484,7 +1485,7 @@ Namespace TERMOLOG.Contabilizzazione
                     nodo.Text = tmp.Nome
                     Dim txtM2 As String = ""
                     If tmp.Millesimi <> 0 AndAlso tmp.Millesimi < 1000 Then
-                        txtM2 = $"{tmp.Millesimi.ToString()} {"‰"}"
+                        txtM2 = $"{tmp.Millesimi.ToString("N3")} {"‰"}"
                     End If
                     ' These indexes follow the cell order of Add_Appartamento: 1 millesimi, 2
                     ' piano, 3 scala.
@@ -1595,7 +1596,7 @@ Namespace TERMOLOG.Contabilizzazione
                     ' this lookup replaces the one made above with the whole Name.
                     temp = ilCondo.GetElementoByGUID(guid.Split("|")(1))
                     Dim tmp As Stagione = CType(temp, Stagione)
-                    nodo.Text = tmp.Nome
+                    nodo.Text = $"{tmp.Nome} [{IIf(tmp.Normativa = Condominio.E_NORMATIVA.UNI_10200_2015, "10200:2015", "10200:2018")}]"
                     nodo.Cells(1).Text = $"{tmp.DataInizio.ToString("dd/MM/yy")} - {tmp.DataFine.ToString("dd/MM/yy")}"
 
                 Case E_LIVELLO.STAGIONE_VETTORI
@@ -1701,7 +1702,7 @@ Namespace TERMOLOG.Contabilizzazione
             If Me.AdvTree1.SelectedNode Is Nothing Then Return Nothing
             If Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.TERMOREG_DISTRIBUZIONE Then
                 Return ilCondo.GetElementoByGUID(Me.AdvTree1.SelectedNode.Name)
-            ElseIf Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.EDIFICIO Then
+            ElseIf Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.TERMOREG_EDIFICIO Then
                 ' With a building selected its first child is returned. If it has no children the
                 ' Return throws, execution falls through to End Function, and the result is
                 ' Nothing.
@@ -1798,7 +1799,7 @@ Namespace TERMOLOG.Contabilizzazione
             If Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.STAGIONE Then
                 ' A season node's Name is STAGIONE_DATIGEN|season, so index 1 is the season GUID.
                 Return ilCondo.Contabilizzazione.Stagioni.Find(Me.AdvTree1.SelectedNode.Name.Split("|")(1))
-            ElseIf Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.STAGIONE Then
+            ElseIf Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.STAGIONE_VETTORI OrElse Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.STAGIONE_GENERATORI OrElse Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.STAGIONE_CONTABILIZZAZIONE Then
                 Return ilCondo.Contabilizzazione.Stagioni.Find(Me.AdvTree1.SelectedNode.Parent.Name.Split("|")(1))
             ElseIf Me.AdvTree1.SelectedNode.Tag = E_LIVELLO.STAGIONE_EDIFICIO Then
                 ' The parent of a season building is the season node itself, and its Name carries
@@ -1864,7 +1865,7 @@ Namespace TERMOLOG.Contabilizzazione
             Dim nodo_p As DevComponents.AdvTree.Node = Me.AdvTree1.SelectedNode.Parent
             Dim ii As Integer = nodo_up.Index
             ' The first child stays where it is.
-            If ii = 0 Then Exit Sub
+            If ii = 0 OrElse nodo_p Is Nothing Then Exit Sub
             nodo_up.Remove()
             ' Example: with children A, B, C and C selected, ii is 2. After Remove the list is A,
             ' B, and inserting at 1 gives A, C, B. Only tree nodes move here, and no data list is
@@ -1881,7 +1882,7 @@ Namespace TERMOLOG.Contabilizzazione
             Dim nodo_p As DevComponents.AdvTree.Node = Me.AdvTree1.SelectedNode.Parent
             Dim ii As Integer = nodo_up.Index
             ' The last child stays where it is.
-            If ii = nodo_p.Nodes.Count - 1 Then Exit Sub
+            If nodo_p Is Nothing OrElse ii = nodo_p.Nodes.Count - 1 Then Exit Sub
             nodo_up.Remove()
             ' Example: with A, B, C and A selected, ii is 0. After Remove the list is B, C, and
             ' inserting at 1 gives B, A, C.
