@@ -154,7 +154,7 @@ Public Class ctrCondominio
       On Error Resume Next
       ' Registra runs first so that ilCondo.Città holds the values on screen before they are
       ' copied to every building and occupant.
-      Registra()
+      If Not Registra() Then Exit Sub
 
       For Each ed As Edificio In ilCondo.Edifici
          ed.Città = ilCondo.Città
