@@ -86,6 +86,7 @@ Partial Public Class ctrContabilizzazione_DatiGenerali
                                                          New Rectangle(rect.X, rect.Y, 2, rect.Height), _
                                                          New Rectangle(rect.Right - 2, rect.Y, 2, rect.Height), _
                                                          New Rectangle(rect.X, rect.Bottom - 2, rect.Width, 2)})
+                brush.Dispose()
                 e.Cancel = True
             End If
 
