@@ -53,9 +53,9 @@ Public Class ctrContabilizzazione_Edificio
         ' Column 1 holds the static apartment name, so activation is moved to the first value
         ' column.
         If e.ColIndex = 1 Then e.ColIndex = 2
-        ' Stops editing of the last row. In gridFabbisogni and gridMIll that row is the "Totale"
-        ' formula row.
-        If e.RowIndex = CType(sender, GridControl).RowCount Then
+        ' Stops editing of the last row in gridFabbisogni and gridMIll, where that row is the
+        ' "Totale" formula row.
+        If e.RowIndex = CType(sender, GridControl).RowCount AndAlso (sender Is gridFabbisogni OrElse sender Is gridMIll) Then
             e.Cancel = True
         End If
     End Sub
@@ -77,6 +77,7 @@ Public Class ctrContabilizzazione_Edificio
             rc.Inflate(-1, -1)
             Dim aRect As Rectangle() = {New Rectangle(rc.X, rc.Y, rc.Width, 2), New Rectangle(rc.X, rc.Y, 2, rc.Height), New Rectangle(rc.Right - 2, rc.Y, 2, rc.Height), New Rectangle(rc.X, rc.Bottom - 2, rc.Width, 2)}
             g.FillRectangles(br, aRect)
+            br.Dispose()
             e.Cancel = True
         End If
 
@@ -305,7 +306,7 @@ Public Class ctrContabilizzazione_Edificio
         gridPTub.ColStyles(1).CellTipText = "Nome dell'appartamento"
 
         iWidthAppartamento = 0
-        For i = 2 To 5
+        For i = 2 To gridPTub.ColCount
             gridPTub.ColStyles(i).CellTipText = "Perdita obbligata"
             gridPTub.ColWidths(i) = 130
             iWidthAppartamento += gridPTub.ColWidths(i)
