@@ -83,7 +83,7 @@ Public Class ctrContabilizzazione_Generatore
 
         If r > 0 AndAlso c > 0 Then
             Dim g As System.Drawing.Graphics = e.Graphics
-            Dim b As System.Drawing.Brush = New System.Drawing.SolidBrush(System.Drawing.Color.Green)
+            Dim b As System.Drawing.Brush = System.Drawing.Brushes.Green
             Dim r1 As Rectangle = e.TargetBounds
             r1.Inflate(-1, -1)
             Dim rects() As Rectangle = {New Rectangle(r1.X, r1.Y, r1.Width, 2), _
@@ -406,6 +406,7 @@ Public Class ctrContabilizzazione_Generatore
 
         End With
         ' Services that are not checked are saved as 0 whatever the grid shows.
+        Err.Clear()
         Generatore.Q_gn_cli = IIf(chkServizio_H.Checked, gridK(1, 2).Text, 0)
         Generatore.Q_gn_ACS = IIf(chkServizio_W.Checked, gridK(2, 2).Text, 0)
         Generatore.Q_gn_cle = IIf(chkServizio_C.Checked, gridK(3, 2).Text, 0)
@@ -414,6 +415,10 @@ Public Class ctrContabilizzazione_Generatore
         Generatore.k_acs = IIf(chkServizio_W.Checked, gridK(2, 3).Text, 0)
         Generatore.k_cle = IIf(chkServizio_C.Checked, gridK(3, 3).Text, 0)
         Generatore.k_v = IIf(chkServizio_V.Checked, gridK(4, 3).Text, 0)
+        If Err.Number <> 0 Then
+            MsgBox("Valore non numerico nella griglia", vbInformation, "Attenzione")
+            Return False
+        End If
         Generatore.RendimentoCOP = txtRendimento.Value
         Generatore.KAuto = chkKAuto.Checked
         ' The combo index matches VettoriEnergetici because Mostra fills the combo in list order.
