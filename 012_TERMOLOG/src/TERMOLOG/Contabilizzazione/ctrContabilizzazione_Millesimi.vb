@@ -230,6 +230,7 @@ Public Class ctrContabilizzazione_Millesimi
 		' The file is named after the selected tab text and saved in the projects folder.
 		Dim nomefile As String = Path.Combine(Programma.Folder_Progetti, TabControlAdv1.SelectedTab.Text & ".xls")
 		TERMOLOG.Strumenti.Griglia.EsportaXLS(gg, nomefile, Globale.folderTemp, False, True)
+		If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 	End Sub
 
 End Class
