@@ -45,7 +45,7 @@ Public Class ctrContabilizzazione_UI
         Dim ColIndex As Integer = e.Style.CellIdentity.ColIndex
 
         If RowIndex > 0 AndAlso e.Style.CellType = "TextBox" Then
-            e.Graphics.FillRectangles(New SolidBrush(Color.Green), New Rectangle() { _
+            e.Graphics.FillRectangles(Brushes.Green, New Rectangle() { _
                             New Rectangle(e.TargetBounds.X, e.TargetBounds.Y, e.TargetBounds.Width, 2), _
                             New Rectangle(e.TargetBounds.X, e.TargetBounds.Y, 2, e.TargetBounds.Height), _
                             New Rectangle(e.TargetBounds.Right - 2, e.TargetBounds.Y, 2, e.TargetBounds.Height), _
@@ -600,7 +600,30 @@ Public Class ctrContabilizzazione_UI
     End Sub
     Private Sub CalcolaMillesimi()
         On Error Resume Next
-        Registra()
+        If (IsNumeric(gridMillesimi(1, 2).Text)) Then
+            Appartamento.Qh_ui_cli = gridMillesimi(1, 2).Text
+        End If
+        If (IsNumeric(gridMillesimi(2, 2).Text)) Then
+            Appartamento.Qh_ui_acs = gridMillesimi(2, 2).Text
+        End If
+        If (IsNumeric(gridMillesimi(3, 2).Text)) Then
+            Appartamento.Qh_ui_cle = gridMillesimi(3, 2).Text
+        End If
+        If (IsNumeric(gridMillesimi(4, 2).Text)) Then
+            Appartamento.Qh_ui_ve = gridMillesimi(4, 2).Text
+        End If
+        If (IsNumeric(gridMillesimi(1, 3).Text)) Then
+            Appartamento.Mill_cli = gridMillesimi(1, 3).Text
+        End If
+        If (IsNumeric(gridMillesimi(2, 3).Text)) Then
+            Appartamento.Mill_acs = gridMillesimi(2, 3).Text
+        End If
+        If (IsNumeric(gridMillesimi(3, 3).Text)) Then
+            Appartamento.Mill_cle = gridMillesimi(3, 3).Text
+        End If
+        If (IsNumeric(gridMillesimi(4, 3).Text)) Then
+            Appartamento.Mill_ve = gridMillesimi(4, 3).Text
+        End If
         With Globale.ilCondo
             Archivi.Contabilizzazione.Condominio.Calcola_Millesimi(.Edifici, .Contabilizzazione.DatiGenerali)
         End With
