@@ -55,6 +55,7 @@ Public Class ctrContabilizzazione_Vettore
       rect.Inflate(-1, -1)
       Dim rectangles() As Rectangle = {New Rectangle(rect.X, rect.Y, rect.Width, 2), New Rectangle(rect.X, rect.Y, 2, rect.Height), New Rectangle(rect.Right - 2, rect.Y, 2, rect.Height), New Rectangle(rect.X, rect.Bottom - 2, rect.Width, 2)}
       g.FillRectangles(b, rectangles)
+      b.Dispose()
       e.Cancel = True
     End If
   End Sub
@@ -236,6 +237,15 @@ Public Class ctrContabilizzazione_Vettore
   Public Function Registra() As Boolean
     On Error Resume Next
     If Not Controlla() Then Return False
+
+    ' Rows of checked services must hold numeric values in both columns before anything is copied.
+    Dim serv() As Boolean = {False, chkServizio_H.Checked, chkServizio_W.Checked, chkServizio_C.Checked, chkServizio_V.Checked}
+    For r As Integer = 1 To 4
+      If serv(r) AndAlso Not (IsNumeric(gridK.Item(r, 2).Text) AndAlso IsNumeric(gridK.Item(r, 3).Text)) Then
+        MsgBox("Valore non numerico nella griglia", MsgBoxStyle.Information, "Attenzione")
+        Return False
+      End If
+    Next
 
     With Vettore
       .Tipo = cmbCombustibile.SelectedIndex
