@@ -207,8 +207,8 @@ Partial Public Class ctrImportaEpix_1
                 LinkLabel1.Text = vet(0)
                 LinkLabel1.Visible = True
             End If
-            ' When vet has only one element, this line fails and is skipped, and Tag stays unset.
-            If vet(1) <> "" Then
+            ' When vet has only one element, Tag falls back to the name.
+            If vet.Length > 1 AndAlso vet(1) <> "" Then
                 LinkLabel1.Tag = vet(1)
             Else
                 LinkLabel1.Tag = vet(0)
