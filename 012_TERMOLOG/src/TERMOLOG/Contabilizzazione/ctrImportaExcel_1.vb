@@ -142,9 +142,11 @@ Public Class ctrImportaExcel_1
                 parser.SetDelimiters(sSeparator)
                 Do Until parser.EndOfData
                     campi = parser.ReadFields()
-                    ' ColCount is reset to each row's field count, so the grid ends with as many
-                    ' columns as the last CSV row has.
-                    gridCondominio.ColCount = campi.Length
+                    ' ColCount is set by the first row and only grows after it, so the grid ends
+                    ' with as many columns as the widest CSV row has.
+                    If Riga = 1 OrElse campi.Length > gridCondominio.ColCount Then
+                        gridCondominio.ColCount = campi.Length
+                    End If
                     gridCondominio.RowCount += 1
                     For j As Integer = 1 To campi.Length
                         ' Grid rows and columns start at 1, parsed fields at 0.

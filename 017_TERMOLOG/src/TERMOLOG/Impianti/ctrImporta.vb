@@ -69,7 +69,11 @@ Public Class ctrImporta
                 While Not testo.EndOfData()
                     c = testo.ReadFields()
                     foglio.RowCount += 1
-                    foglio.ColCount = c.Length
+                    ' ColCount is set by the first row and only grows after it, so the grid ends
+                    ' with as many columns as the widest CSV row has.
+                    If i = 1 OrElse c.Length > foglio.ColCount Then
+                        foglio.ColCount = c.Length
+                    End If
                     For col As Integer = 1 To c.Length
                         ' Grid rows and columns start at 1 while the parsed fields start at 0, so
                         ' field col - 1 goes into column col.
