@@ -302,6 +302,7 @@ Partial Public Class ctrPersona
         Me.pPersona.fax_studio = Me.txtFax.Text
         Me.pPersona.email = Me.txtEmail.Text
 
+        If Err.Number <> 0 Then Return
         dataListener.ResetListener()
     End Sub
 
