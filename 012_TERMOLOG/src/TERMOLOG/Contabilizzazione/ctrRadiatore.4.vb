@@ -114,9 +114,9 @@ Partial Public Class ctrRadiatore
                         ' two radiators end up with the same valve GUID.
                         _radiatore.valvola = _ValvolaTermostatica.Clone
                         _radiatore.valvola.GUID = Guid.NewGuid.ToString
-                        _radiatore.TestinaTermostatica.Marca = lookupValvola.ValvolaTermostaticaSelezionato.Marca
-                        _radiatore.TestinaTermostatica.Modello = lookupValvola.ValvolaTermostaticaSelezionato.Modello
-                        _radiatore.TestinaTermostatica.Tipo = lookupValvola.ValvolaTermostaticaSelezionato.Tipo
+                        _radiatore.TestinaTermostatica.Marca = If(lookupValvola.ValvolaTermostaticaSelezionato Is Nothing, "", lookupValvola.ValvolaTermostaticaSelezionato.Marca)
+                        _radiatore.TestinaTermostatica.Modello = If(lookupValvola.ValvolaTermostaticaSelezionato Is Nothing, "", lookupValvola.ValvolaTermostaticaSelezionato.Modello)
+                        _radiatore.TestinaTermostatica.Tipo = If(lookupValvola.ValvolaTermostaticaSelezionato Is Nothing, "", lookupValvola.ValvolaTermostaticaSelezionato.Tipo)
 
                         'RADIATORE ripartitore monofunevlarix
                         _radiatore.MontaggioTestina = cmbTestina_Montaggio.SelectedIndex
@@ -205,9 +205,9 @@ Partial Public Class ctrRadiatore
                 For Each _ambiente As Ambiente In _appartamento.Ambienti
                     For Each _radiatore As Radiatore In _ambiente.Radiatori
                         _radiatore.Anagrafica.IDDB = _ID
-                        _radiatore.Anagrafica.Marca = lookupRadiatore.RadiatoreSelezionato.Marca
-                        _radiatore.Anagrafica.Modello = lookupRadiatore.RadiatoreSelezionato.Modello
-                        _radiatore.Anagrafica.Tipo = lookupRadiatore.RadiatoreSelezionato.Tipo
+                        _radiatore.Anagrafica.Marca = If(lookupRadiatore.RadiatoreSelezionato Is Nothing, "", lookupRadiatore.RadiatoreSelezionato.Marca)
+                        _radiatore.Anagrafica.Modello = If(lookupRadiatore.RadiatoreSelezionato Is Nothing, "", lookupRadiatore.RadiatoreSelezionato.Modello)
+                        _radiatore.Anagrafica.Tipo = If(lookupRadiatore.RadiatoreSelezionato Is Nothing, "", lookupRadiatore.RadiatoreSelezionato.Tipo)
 
                         _radiatore.ElementoSingolo = lookupRadiatore.RadiatoreSelezionato.PezzoUnico
 
