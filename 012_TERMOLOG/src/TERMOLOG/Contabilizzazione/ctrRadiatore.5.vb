@@ -154,9 +154,10 @@ Namespace TERMOLOG.Contabilizzazione
     Private Sub chkScaldasalviette_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkScaldasalviette.CheckedChanged
       On Error Resume Next
       ' A towel warmer is a single piece, so the element count is forced to 1. Setting Value does
-      ' not raise Validated, so this handler does not recalculate.
+      ' not raise Validated, so this handler recalculates itself.
       If Me.chkScaldasalviette.Checked Then
         Me.txtNumElem.Value = 1D
+        Calcola()
       End If
       ' Unchecking re-enables the count but leaves it at 1.
       Me.txtNumElem.Enabled = Not Me.chkScaldasalviette.Checked
@@ -291,7 +292,7 @@ Namespace TERMOLOG.Contabilizzazione
       ' Setting PezzoUnico here triggers the towel-warmer handler, which forces one element and
       ' locks the count. That is why it comes before Calcola.
       chkScaldasalviette.Checked = radiatoreScelto.PezzoUnico
-      ' Calcola runs once, after all catalogue values are in place.
+      ' Calcola runs here after all catalogue values are in place (the towel-warmer handler may have run it too).
       Calcola()
       Me.Cursor = Cursors.Default
     End Sub
