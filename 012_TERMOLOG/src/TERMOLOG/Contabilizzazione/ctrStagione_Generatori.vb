@@ -456,6 +456,7 @@ Public Class ctrStagione_Generatori
 
         ' Calcola totali
         Calcola()
+        Err.Clear()
         Dim generatori As Integer
         ' Registra dati calore
         For irow As Integer = 1 To Me.gridGeneratori.RowCount
@@ -476,6 +477,11 @@ Public Class ctrStagione_Generatori
                 Case Archivi.Contabilizzazione.Generatore.E_TIPO_CONTABILIZZAZIONE.NESSUN_CONTATORE
             End Select
         Next
+
+        If Err.Number <> 0 Then
+            MsgBox("Le letture dei contatori devono essere numeriche.", MsgBoxStyle.Information, "Attenzione")
+            Return False
+        End If
 
         pModificato = False
 
@@ -531,13 +537,18 @@ Public Class ctrStagione_Generatori
             If (Me.gridGeneratori.Item(irow, E_COLONNA.LetturaIni).Text = "-" AndAlso Me.gridGeneratori.Item(irow, E_COLONNA.LetturaFin).Text = "-" AndAlso Me.gridGeneratori.Item(irow, E_COLONNA.LetturaAgg).Text = "-") Then
                 Me.gridGeneratori.Item(irow, E_COLONNA.Consumo).Text = "-"
             Else
+                Err.Clear()
                 lett_iniz = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaIni).Text)
                 lett_fin = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaFin).Text)
                 lett_agg = CDbl(Me.gridGeneratori.Item(irow, E_COLONNA.LetturaAgg).Text)
 
                 consumo = lett_fin - lett_iniz + lett_agg
 
-                Me.gridGeneratori.Item(irow, E_COLONNA.Consumo).Text = consumo.ToString("N2")
+                If Err.Number <> 0 Then
+                    Me.gridGeneratori.Item(irow, E_COLONNA.Consumo).Text = String.Empty
+                Else
+                    Me.gridGeneratori.Item(irow, E_COLONNA.Consumo).Text = consumo.ToString("N2")
+                End If
 
             End If
         Next
@@ -583,6 +594,7 @@ Public Class ctrStagione_Generatori
         If (frm.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             Mostra()
         End If
+        frm.Dispose()
 
     End Sub
 #End Region
