@@ -3,8 +3,8 @@ Imports TERMOLOG.Strumenti
 Namespace TERMOLOG.Contabilizzazione
 Public Class ctrStagione_TutteUI
     ''' <summary>
-    ''' Set to True when a cell edit completes. Set back to False at the end of Mostra and of
-    ''' Registra.
+    ''' Set to True when a cell edit completes. Set back to False at the end of Mostra and of a
+    ''' successful Registra.
     ''' </summary>
     Public Property Modificato As Boolean
     Public Property [Stagione] As Archivi.Contabilizzazione.Stagione
@@ -64,7 +64,8 @@ Public Class ctrStagione_TutteUI
             Or e.ColIndex = E_COLONNA_RIP.LetturaFin _
             Or e.ColIndex = E_COLONNA_RIP.LetturaAgg Then
 
-            Calcola(gridUR, -1)
+            Me.BeginInvoke(New Action(Of Syncfusion.Windows.Forms.Grid.GridControl, Integer)(AddressOf Calcola), gridUR, -1)
+            Modificato = True
 
         Else
             e.Cancel = True
@@ -86,7 +87,8 @@ Public Class ctrStagione_TutteUI
             Or e.ColIndex = E_COLONNA.LetturaFin _
             Or e.ColIndex = E_COLONNA.LetturaAgg Then
 
-            Calcola(sender, -1)
+            Me.BeginInvoke(New Action(Of Syncfusion.Windows.Forms.Grid.GridControl, Integer)(AddressOf Calcola), sender, -1)
+            Modificato = True
 
         Else
             e.Cancel = True
@@ -113,7 +115,7 @@ Public Class ctrStagione_TutteUI
             Case Else
                 With e
                     If (.Options And Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.SetFocus) = Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.SetFocus _
-                                    OrElse (.Options And Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None) = Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None Then
+                                    OrElse .Options = Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.None Then
                         ' Past the last row, the cell returns to row 2, the first row below the
                         ' first apartment header.
                         If e.RowIndex = gridUR.RowCount Then
@@ -155,14 +157,14 @@ Public Class ctrStagione_TutteUI
 
             Case Else
                 With e
-                    ' With focus being set, leaving the reading columns moves the cell two rows
-                    ' down to the initial reading and wraps to row 2 after the last row. Otherwise
+                    ' With focus being set, leaving the reading columns moves the cell to the next
+                    ' service row at the initial reading and wraps to row 2 after the last row. Otherwise
                     ' the cell stays on the row at the additional reading.
                     If .Options = Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions.SetFocus Then
                         If .RowIndex = sender.rowcount Then
                             e.RowIndex = 2
                         Else
-                            .RowIndex += 2
+                            If CType(sender, Syncfusion.Windows.Forms.Grid.GridControl)(.RowIndex + 1, 1).Clickable = False Then .RowIndex += 2 Else .RowIndex += 1
                         End If
 
                         .ColIndex = E_COLONNA.LetturaIni
@@ -454,12 +456,14 @@ Public Class ctrStagione_TutteUI
     ''' Writes the grid texts back into the Stagione objects. Each row is located through the Tags
     ''' set by Mostra. In the building grid, column 1 holds the building index. In the apartment
     ''' grid, columns 6 and 2 hold the building and apartment indices. In gridUR, column 1 holds the
-    ''' radiator GUID. Text is converted implicitly to the target property. Under On Error Resume
-    ''' Next, a text that cannot be converted skips only that assignment and leaves the previous
-    ''' value. The function always returns True.
+    ''' radiator GUID. Text is converted implicitly to the target property. A text that cannot be
+    ''' converted skips only that assignment and leaves the previous value. The function then
+    ''' says so, returns False and Modificato stays True.
     ''' </summary>
     Public Function Registra() As Boolean
-        On Error Resume Next
+        On Error GoTo Errore
+
+        Dim bErrore As Boolean = False
 
         Dim idx_Edificio As Integer           'indice nell'array
         Dim idx_Appartamento As Integer       'indice nell'array
@@ -501,6 +505,10 @@ Public Class ctrStagione_TutteUI
         Next
 
         For rig As Integer = 1 To gridContatoriAppartamenti.RowCount
+
+            ' Apartment header rows carry no Tags and hold no readings, so they are skipped, as in
+            ' gridUR below; their indices would otherwise read as 0.
+            If gridContatoriAppartamenti.Item(rig, 6).Tag Is Nothing Then Continue For
 
             With gridContatoriAppartamenti
                 idx_Edificio = .Item(rig, 6).Tag
@@ -565,9 +573,18 @@ Public Class ctrStagione_TutteUI
             End With
         Next
 
+        If bErrore Then
+            MsgBox("Le letture dei contatori devono essere numeriche.", MsgBoxStyle.Information, "Attenzione")
+            Return False
+        End If
+
         Modificato = False
 
         Return True
+
+Errore:
+        bErrore = True
+        Resume Next
 
     End Function
     ''' <summary>
