@@ -94,8 +94,10 @@ Public Class ctrStagione_Generatori
             e.Cancel = True
         Else
             If (e.ColIndex = E_COLONNA.LetturaIni Or e.ColIndex = E_COLONNA.LetturaFin Or e.ColIndex = E_COLONNA.LetturaAgg) Then
-                ' A paste can span several rows, so all rows are recalculated.
-                Calcola()
+                ' A paste can span several rows, so all rows are recalculated once the pasted
+                ' text is in the cells.
+                Me.BeginInvoke(New Action(Of Integer)(AddressOf Calcola), -1)
+                pModificato = True
             Else
                 e.Cancel = True
             End If
@@ -118,7 +120,7 @@ Public Class ctrStagione_Generatori
             Case E_COLONNA.FuoriUso
 
             Case Else
-                If (e.Options And CType(2, GridSetCurrentCellOptions)) = CType(2, GridSetCurrentCellOptions) OrElse (e.Options And GridSetCurrentCellOptions.None) = GridSetCurrentCellOptions.None Then
+                If (e.Options And CType(2, GridSetCurrentCellOptions)) = CType(2, GridSetCurrentCellOptions) OrElse e.Options = GridSetCurrentCellOptions.None Then
                     ' Arriving on Consumo moves on to the status cell. Arriving on Contatore or UM
                     ' goes to the initial reading of the next row, wrapping from the last row to
                     ' row 1.

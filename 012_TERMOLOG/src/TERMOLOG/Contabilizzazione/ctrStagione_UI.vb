@@ -89,19 +89,20 @@ Public Class ctrStagione_UI
     Private Sub gridUR_PasteCellText(sender As Object, e As GridPasteCellTextEventArgs) Handles gridUR.PasteCellText
         ' Pasting is allowed only into LetturaIni, LetturaFin and LetturaAgg (3, 4, 5). These
         ' numbers are written out here, so they must change if E_COLONNA_RIP is renumbered.
-        If e.ColIndex <> 3 And e.ColIndex <> 4 And e.ColIndex <> 5 Then e.Cancel = True
+        If e.ColIndex <> 3 And e.ColIndex <> 4 And e.ColIndex <> 5 Then e.Cancel = True Else pModificato = True
     End Sub
 
     Private Sub gridContatore_PasteCellText(sender As Object, e As GridPasteCellTextEventArgs) Handles gridContatore.PasteCellText
         ' Pasting is allowed only into LetturaIni, LetturaFin and LetturaAgg (2, 3, 4). These
         ' numbers are written out here, so they must change if E_COLONNA is renumbered.
-        If e.ColIndex <> 2 And e.ColIndex <> 3 And e.ColIndex <> 4 Then e.Cancel = True
+        If e.ColIndex <> 2 And e.ColIndex <> 3 And e.ColIndex <> 4 Then e.Cancel = True Else pModificato = True
     End Sub
 
     ''' <summary>
     ''' Only the reading columns can hold the current cell. A click on Ambiente goes to LetturaIni
-    ''' of that row, or of the next row if the clicked cell is not clickable. Other columns send the
-    ''' cell to LetturaIni of a following row, wrapping to row 1 after the last row.
+    ''' of that row, or of the next row if the clicked cell is not clickable. Other columns, when the
+    ''' move goes across or carries no options, send the cell to LetturaIni of a following row,
+    ''' wrapping to row 1 after the last row; otherwise the cell stays on its row at LetturaAgg.
     ''' </summary>
     Private Sub gridUR_CurrentCellActivating(sender As Object, e As GridCurrentCellActivatingEventArgs) Handles gridUR.CurrentCellActivating
         On Error Resume Next
@@ -115,7 +116,7 @@ Public Class ctrStagione_UI
                 Exit Sub
         End Select
 
-        If (e.Options And GridSetCurrentCellOptions.MoveAcross) = GridSetCurrentCellOptions.MoveAcross OrElse (e.Options And GridSetCurrentCellOptions.None) = 0 Then
+        If (e.Options And GridSetCurrentCellOptions.MoveAcross) = GridSetCurrentCellOptions.MoveAcross OrElse e.Options = GridSetCurrentCellOptions.None Then
             If e.RowIndex = gridUR.RowCount Then
                 e.RowIndex = 1
             Else
@@ -134,8 +135,9 @@ Public Class ctrStagione_UI
     End Sub
 
     ''' <summary>
-    ''' From a non-reading column the cell moves two rows down to LetturaIni, or to row 2 when it is
-    ''' already on the last row.
+    ''' From a non-reading column, when the move goes across or carries no options, the cell moves
+    ''' one row down to LetturaIni, or to row 1 when it is already on the last row; otherwise it
+    ''' stays on its row at LetturaAgg.
     ''' </summary>
     Private Sub gridContatore_CurrentCellActivating(sender As Object, e As GridCurrentCellActivatingEventArgs) Handles gridContatore.CurrentCellActivating
         On Error Resume Next
@@ -149,11 +151,11 @@ Public Class ctrStagione_UI
                 Exit Sub
         End Select
 
-        If (e.Options And GridSetCurrentCellOptions.MoveAcross) = GridSetCurrentCellOptions.MoveAcross OrElse (e.Options And GridSetCurrentCellOptions.None) = 0 Then
+        If (e.Options And GridSetCurrentCellOptions.MoveAcross) = GridSetCurrentCellOptions.MoveAcross OrElse e.Options = GridSetCurrentCellOptions.None Then
             If e.RowIndex = sender.rowcount Then
-                e.RowIndex = 2
+                e.RowIndex = 1
             Else
-                e.RowIndex += 2
+                e.RowIndex += 1
             End If
             e.ColIndex = E_COLONNA.LetturaIni
         Else
@@ -601,6 +603,15 @@ Public Class ctrStagione_UI
                 Return False
             End If
         End If
+
+        For riga As Integer = 1 To 3
+            For col As Integer = E_COLONNA.LetturaIni To E_COLONNA.LetturaAgg
+                If Not IsNumeric(gridContatore.Item(riga, col).Text) Then
+                    MsgBox("Le letture dei contatori devono essere numeriche.", MsgBoxStyle.Information, "TERMOLOG")
+                    Return False
+                End If
+            Next
+        Next
 
         Return True
     End Function
