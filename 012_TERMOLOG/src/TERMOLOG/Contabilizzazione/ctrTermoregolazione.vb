@@ -177,6 +177,7 @@ Public Class ctrTermoregolazione
             Return (False)
         End If
 
+        dato = 0
         dato = txtDeltaT.Text
         If dato <= 0 Then
             MsgBox("Il valore del salto di temperatura di progetto è nullo o negativo. Correggi", MsgBoxStyle.Information, "Attenzione")
