@@ -89,6 +89,7 @@ Public Class ctrTermoregolazione_Calcolo
         Dim noWS As Integer = 2
         Dim noRow As Long
         Dim noCol As Integer
+        Dim salvato As Boolean = False
 
         Dim Excel As New Syncfusion.XlsIO.ExcelEngine
         With Excel
@@ -119,16 +120,19 @@ Public Class ctrTermoregolazione_Calcolo
                 '-------------------------------------------
                 Wks = Nothing
 
+                Err.Clear()
                 Wkb.SaveAs(nomefile)
+                salvato = (Err.Number = 0)
                 Wkb.Close()
                 Wkb = Nothing
 
             End With
         End With
+        Excel.Dispose()
 
 
-        ' Errors above are skipped, so the prompt appears only when a file is found at the path.
-        If File.Exists(nomefile) Then
+        ' Errors above are skipped, so the prompt appears only when the save succeeded and a file is found at the path.
+        If salvato AndAlso File.Exists(nomefile) Then
 
             If MsgBox("Vuoi aprire il file appena esportato?", vbQuestion + vbYesNo, "Attenzione") = vbYes Then
                 Process.Start(nomefile)
