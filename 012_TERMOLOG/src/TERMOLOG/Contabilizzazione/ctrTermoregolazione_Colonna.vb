@@ -191,7 +191,7 @@ Public Class ctrTermoregolazione_Colonna
         e.Graphics.DrawRectangle(Pens.Silver, 0, 0, Panel2.Width - 1, Panel2.Height - 1)
     End Sub
 
-    Private Sub txtAscissa_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLunghezza.TextChanged, txtAscissa.TextChanged, txtCsi.TextChanged, txtDeltaT.TextChanged, txtNome.TextChanged
+    Private Sub txtAscissa_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLunghezza.TextChanged, txtAscissa.TextChanged, txtCsi.TextChanged, txtCsiTubo.TextChanged, txtDeltaT.TextChanged, txtNome.TextChanged
         Modificato = True
     End Sub
 
@@ -334,6 +334,7 @@ Public Class ctrTermoregolazione_Colonna
         Montante.L = CDbl(txtLunghezza.Text)
         Montante.AscissaAttacco = CDbl(txtAscissa.Text)
         Montante.CsiRadiatore = CDbl(txtCsi.Text)
+        Montante.CsiTubo = CDbl(txtCsiTubo.Text)
         Montante.DeltaT = CDbl(txtDeltaT.Text)
         Modificato = False
         Dim guid As String = ""
