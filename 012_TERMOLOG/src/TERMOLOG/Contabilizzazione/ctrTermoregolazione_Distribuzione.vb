@@ -160,6 +160,7 @@ Public Class ctrTermoregolazione_Distribuzione
                 ' on over the remaining risers.
                 m.Terminali.Remove(t)
                 gridRadiatori.Rows.RemoveRange(indiceRiga, indiceRiga)
+                gridMontanti(gridMontanti.CurrentCell.RowIndex, 5).Text = m.Terminali.Count
                 Modificato = True
                 Exit For
 
@@ -191,6 +192,7 @@ Public Class ctrTermoregolazione_Distribuzione
     End Sub
 
     Private Sub gridMontanti_CurrentCellMoved(ByVal sender As Object, ByVal e As Syncfusion.Windows.Forms.Grid.GridCurrentCellMovedEventArgs) Handles gridMontanti.CurrentCellMoved
+        If Not pEsci Then SalvaPiani()
         MostraMontante()
     End Sub
 
@@ -560,6 +562,7 @@ Public Class ctrTermoregolazione_Distribuzione
             gridRadiatori.ColStyles(i).ShowButtons = GridShowButtons.Show
         Next
 
+        If gridMontanti.RowCount = 0 Then gridRadiatori.RowCount = 0
         ' Moving to the first row raises CurrentCellMoved, which fills the floors grid through
         ' MostraMontante.
         gridMontanti.CurrentCell.MoveTo(1, 1, GridSetCurrentCellOptions.SelectCurrentCell)
@@ -586,8 +589,7 @@ Public Class ctrTermoregolazione_Distribuzione
 
         Distribuzione.Diametro = cmbDiametro.Text
         Distribuzione.Nome = txtNome.Text
-        ' An empty or non-numeric value makes CDbl throw. Under On Error Resume Next that line is
-        ' then skipped and DeltaPDisp keeps its previous value.
+        ' Controlla has already rejected an empty or non-numeric value, so CDbl does not throw here.
         Distribuzione.DeltaPDisp = CDbl(txtDeltaPMedio.Text)
 
         Dim cod As String = ""
@@ -696,6 +698,19 @@ Public Class ctrTermoregolazione_Distribuzione
 
     End Sub
 
+    Private Sub SalvaPiani()
+        On Error Resume Next
+        For Each m As Montante In Distribuzione.Montanti
+            For s As Integer = 1 To gridRadiatori.RowCount
+                Dim t As TerminaleEmissione = Nothing
+                t = m.Terminali.Find(CStr(gridRadiatori(s, 1).Tag))
+                If t Is Nothing Then Continue For
+                t.HPiano = gridRadiatori(s, 1).CellValue
+                t.Diametro = gridRadiatori(s, 2).Text
+            Next
+        Next
+    End Sub
+
     Public Sub SetFocus()
         txtNome.Focus()
     End Sub
@@ -711,6 +726,11 @@ Public Class ctrTermoregolazione_Distribuzione
         If txtNome.Text.Trim = "" Then
             MsgBox("Il nome è necessario", vbInformation, "Attenzione")
             txtNome.Focus()
+            Return False
+        End If
+        If Not IsNumeric(txtDeltaPMedio.Text) Then
+            MsgBox("Il valore di ΔP non è valido", vbInformation, "Attenzione")
+            txtDeltaPMedio.Focus()
             Return False
         End If
         Return True
