@@ -326,7 +326,7 @@ Public Class ctrTermoregolazione_TerminaliDiPiano
     ''' </summary>
     Private Function Controlla()
         On Error Resume Next
-        If Me.txtHPiano.Text.Trim = "" Then
+        If Me.txtHPiano.Text.Trim = "" OrElse Not IsNumeric(Me.txtHPiano.Text) Then
             MsgBox("L'altezza di piano è obbligatoria", MsgBoxStyle.Information, "Attenzione")
             Me.txtHPiano.Focus()
             Return False
@@ -472,6 +472,7 @@ Public Class ctrTermoregolazione_TerminaliDiPiano
                 rad = CType(ilCondo.GetElementoByGUID(Terminale.GUIDRadDx), Radiatore)
                 fPreregolazione.Appartamento = app.Nome
             End If
+            If app Is Nothing OrElse rad Is Nothing Then Exit Sub
 
             ' A radiator's parent is its room, and an apartment's parent is its building.
             amb = DirectCast(ilCondo.GetElementoParentByGUID(rad.GUID), TERMOLOG.Archivi.Contabilizzazione.Ambiente)
