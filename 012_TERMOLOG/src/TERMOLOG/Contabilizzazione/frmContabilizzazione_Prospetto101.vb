@@ -78,9 +78,8 @@ Public Class frmContabilizzazione_Prospetto101
 
         End Select
 
-        ' N2 rounds to two decimals and Valore parses this text back, so 0.265 is returned as
-        ' 0.27.
-        Me.TextBox1.Text = coefficiente.ToString("N2")
+        ' Valore parses this text back, so the value is written in full, without rounding.
+        Me.TextBox1.Text = coefficiente.ToString()
     End Sub
     Private Sub initForm()
         On Error Resume Next
