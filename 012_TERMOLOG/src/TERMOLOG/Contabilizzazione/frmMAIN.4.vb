@@ -48,6 +48,7 @@ Partial Public Class frmMAIN
         End If
         If nomeFileCondo = "" Then Return False
 
+        Err.Clear()
         Dim myWriter As New StreamWriter(nomeFileCondo)
         Dim xtmWriter As New XmlTextWriter(myWriter)
 
@@ -57,6 +58,10 @@ Partial Public Class frmMAIN
 
         xtmWriter.Close()
         myWriter.Close()
+        If Err.Number <> 0 Then
+            MsgBox(String.Format("Non sono riuscito a salvare il progetto. {0}{1}{2} ", vbCrLf, vbCrLf, Err.Description), MsgBoxStyle.Critical, cTxtAttenzione)
+            Return False
+        End If
 
         '' -- Creiamo il thumbnail!! e il file del Progetto
         Dim FileThumb As String = Path.Combine(Folder_Thumb, Path.GetFileName(nomeFileCondo) & ".jpg")
@@ -106,7 +111,9 @@ Partial Public Class frmMAIN
         If nome = "" Then Return False
 
         If nome.ToLower().EndsWith(".cntx") Then
+            Dim precedente As TERMOLOG.Archivi.Contabilizzazione.Condominio = ilCondo
             ilCondo = New TERMOLOG.Archivi.Contabilizzazione.Condominio
+            Err.Clear()
 
             Dim myReader As New StreamReader(nome)
             Dim xtmReader As New XmlTextReader(myReader)
@@ -118,6 +125,11 @@ Partial Public Class frmMAIN
 
             xtmReader.Close()
             myReader.Close()
+            If Err.Number <> 0 Then
+                MsgBox(String.Format("Non sono riuscito ad aprire il progetto. {0}{1}{2} ", vbCrLf, vbCrLf, Err.Description), MsgBoxStyle.Critical, cTxtAttenzione)
+                ilCondo = precedente
+                Return False
+            End If
 
             nomeFileCondo = nome
 
@@ -126,7 +138,9 @@ Partial Public Class frmMAIN
             Modo = frmMAIN.E_MODO.E_PROGETTO_APERTO
             Modo_Cambia()
             Modo_AggiornaCaption()
+            Modificato = False
         Else
+            Modificato = False
             Dim wz As New frmWizard(frmWizard.E_QUALE.EPIX, nome)
             wz.Owner = Me
             If wz.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -140,7 +154,6 @@ Partial Public Class frmMAIN
                 CtrAlbero1.SelezioneElemento(ilCondo.GUID)
             End If
         End If
-        Modificato = False
     End Function
 
     Public Function IO_Nuovo(Optional ByVal SaltaWizard As Boolean = False) As Boolean
