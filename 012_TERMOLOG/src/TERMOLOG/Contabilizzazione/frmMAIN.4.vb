@@ -153,6 +153,7 @@ Partial Public Class frmMAIN
                 Modificato = True
                 CtrAlbero1.SelezioneElemento(ilCondo.GUID)
             End If
+            wz.Dispose()
         End If
     End Function
 

@@ -64,6 +64,7 @@ Partial Public Class frmMAIN
         Dim frm As New Archivi.frmNote(FolderTemp)
         frm.LeRevisioni = prog.Revisioni
         frm.ShowDialog()
+        frm.Dispose()
         ' The project is saved whatever way the notes dialog was closed.
         prog.Salva(False)
     End Sub
@@ -173,6 +174,7 @@ Partial Public Class frmMAIN
                 Modificato = True
                 CtrAlbero1.SelezioneElemento(ilCondo.GUID)
             End If
+            frm.Dispose()
         End If
     End Sub
     Private Sub btnSuperTab_XLS_Click(sender As Object, e As EventArgs) Handles btnSuperTab_XLS.Click
@@ -576,6 +578,7 @@ Partial Public Class frmMAIN
                     End If
 
                 Catch ex As Exception
+                    MsgBox(String.Format("Non sono riuscito a creare il documento. {0}{1}{2} ", vbCrLf, vbCrLf, ex.Message), MsgBoxStyle.Critical, cTxtAttenzione)
                 End Try
             End Using
         End If
@@ -707,6 +710,7 @@ Partial Public Class frmMAIN
                     End If
 
                 Catch ex As Exception
+                    MsgBox(String.Format("Non sono riuscito a creare il documento. {0}{1}{2} ", vbCrLf, vbCrLf, ex.Message), MsgBoxStyle.Critical, cTxtAttenzione)
                 End Try
             End Using
 

@@ -48,8 +48,7 @@ Partial Public Class frmMAIN
             nomeFileWord = nomeFile
 
             ' The old file is deleted before saving, so the existence check below reflects only
-            ' this save. If the delete fails, the Catch below swallows the error and no message is
-            ' shown.
+            ' this save. If the delete fails, the Catch below reports the error.
             If IO.File.Exists(nomeFile) Then
                 IO.File.Delete(nomeFile)
             End If
@@ -63,7 +62,7 @@ Partial Public Class frmMAIN
             End If
 
         Catch ex As Exception
-
+            MsgBox(String.Format("Non sono riuscito a creare il documento. {0}{1}{2} ", vbCrLf, vbCrLf, ex.Message), MsgBoxStyle.Critical, cTxtAttenzione)
         Finally
             ' The TextControl is disposed even when building or saving the document fails.
             myTxt.Dispose()
@@ -174,7 +173,7 @@ Partial Public Class frmMAIN
                 MsgBox(String.Format("Non sono riuscito a creare il documento. {0}{1}{2} ", vbCrLf, vbCrLf, Err.Description), MsgBoxStyle.Critical, cTxtAttenzione)
             End If
         Catch ex As Exception
-
+            MsgBox(String.Format("Non sono riuscito a creare il documento. {0}{1}{2} ", vbCrLf, vbCrLf, ex.Message), MsgBoxStyle.Critical, cTxtAttenzione)
         Finally
             myTxt.Dispose()
         End Try
@@ -232,7 +231,7 @@ Partial Public Class frmMAIN
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox(String.Format("Non sono riuscito a creare il documento. {0}{1}{2} ", vbCrLf, vbCrLf, ex.Message), MsgBoxStyle.Critical, cTxtAttenzione)
                 Finally
                     myTxt.Dispose()
                 End Try

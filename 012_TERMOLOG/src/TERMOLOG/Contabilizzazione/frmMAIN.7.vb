@@ -293,6 +293,7 @@ Partial Public Class frmMAIN
         Else
 
         End If
+        f.Dispose()
 
     End Sub
 
