@@ -176,6 +176,8 @@ Public Class ctrSelezionaComputo
         ' Sorting and searching pass True and reuse p and both caches. Only New_Load and refresh
         ' fetch the projects again and empty the caches.
         If Not nonCaricare Then
+            ' A failed call leaves p Nothing, not the list of the previous load.
+            p = Nothing
             p = t.GetProgetti()
             Me.dizPreventivi.Clear()
             Me.dizTotali.Clear()
@@ -322,11 +324,9 @@ Public Class ctrSelezionaComputo
                         For h As Integer = 0 To prodottiMisure.PrezziProdottiPreventivo.Count - 1
 
                             If prodottiMisure.PrezziProdottiPreventivo(h).ProjectProductPriceId = prodottiMisure.ProdottiPreventivo(i).ProjectCatalogPriceId Then
-                                ' Str always writes a point as the decimal mark, and CDbl reads
-                                ' with the current culture. So this parse holds only where the
-                                ' comma is the decimal separator. For example, 12.5 becomes "
-                                ' 12.5", then "12,5", then 12.5.
-                                prezzo = CDbl(Str(prodottiMisure.PrezziProdottiPreventivo(h).Price).Replace(".", ",").Trim)
+                                ' The price is taken as a number, so the result does not depend
+                                ' on the current culture.
+                                prezzo = prodottiMisure.PrezziProdottiPreventivo(h).Price
                                 Exit For
                             End If
                         Next
@@ -502,14 +502,18 @@ Public Class ctrSelezionaComputo
 
         If IsNothing(PreventivoSelezionato) Then Exit Sub
 
+        ' A failed call leaves groups Nothing, not the groupings of the previous project.
+        groups = Nothing
         groups = t.GetRaggruppatori(PreventivoSelezionato.ProjectId)
         cmbRaggruppatori.BeginUpdate()
         cmbRaggruppatori.Items.Clear()
         ' This placeholder keeps the combo indexes one ahead of groups.Values.
         cmbRaggruppatori.Items.Add("---")
-        For i As Integer = 0 To groups.Values.Count - 1
-            cmbRaggruppatori.Items.Add(groups.Values(i).Description)
-        Next
+        If Not IsNothing(groups) Then
+            For i As Integer = 0 To groups.Values.Count - 1
+                cmbRaggruppatori.Items.Add(groups.Values(i).Description)
+            Next
+        End If
         cmbRaggruppatori.EndUpdate()
         cmbRaggruppatori.SelectedIndex = 0
     End Sub
