@@ -241,8 +241,8 @@ Public Class frmGeneratoriNew
 
                 Case E_TIPO_GENERATORE.COGENERATORI
                     escludiTutti()
-                    btnCoge.PerformClick()
                     cogeneratoriAmmessa = True
+                    btnCoge.PerformClick()
 
                 Case E_TIPO_GENERATORE.COMBUSTIONE
                     escludiTutti()
@@ -1000,22 +1000,28 @@ Public Class frmGeneratoriNew
     Private pidNuovo As Integer
 
     ''' <summary>
-    ''' A new ctrCloud is created, filled to the form and put in front on every call. FormClosing
-    ''' hides it to get back to the list.
+    ''' A ctrCloud is created and filled to the form on the first call; every call shows it and
+    ''' puts it in front. FormClosing hides it to get back to the list.
     ''' </summary>
     Private Sub CreaCloud()
 
         On Error Resume Next
 
-        CtrCloud1 = New ctrCloud
+        If CtrCloud1 Is Nothing Then
 
-        CtrCloud1.CreateControl()
+            CtrCloud1 = New ctrCloud
 
-        CtrCloud1.Dock = DockStyle.Fill
+            CtrCloud1.CreateControl()
 
-        CtrCloud1.Filtro = "GENERATORE"
+            CtrCloud1.Dock = DockStyle.Fill
 
-        Me.Controls.Add(CtrCloud1)
+            CtrCloud1.Filtro = "GENERATORE"
+
+            Me.Controls.Add(CtrCloud1)
+
+        End If
+
+        CtrCloud1.Visible = True
 
         CtrCloud1.BringToFront()
 
