@@ -616,6 +616,7 @@ Partial Public Class frmMAIN
 
         Dim frmOpzioni As New frmOpzioni
         frmOpzioni.ShowDialog()
+        frmOpzioni.Dispose()
 
     End Sub
 
@@ -728,6 +729,7 @@ Partial Public Class frmMAIN
 
         Dim frmOpzioni As New frmOpzioni
         frmOpzioni.ShowDialog()
+        frmOpzioni.Dispose()
 
     End Sub
 
