@@ -19,7 +19,7 @@ Public Class Issue110BTests
             ClGlobal.edificio.UnitàImmobiliari.Add(New Edificio.UnitàImmobiliare With {.Nome = "UI " & k, .Edificio = ClGlobal.edificio.Edifici(0).GUID})
         Next
         Dim rel = Path.Combine(d, "relazione.rel")
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), rel)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), rel, True)
         With ClGlobal.prog.IstanzaProprieta
             .gb_numZone = unita
             ReDim .gb_Zone(unita)
