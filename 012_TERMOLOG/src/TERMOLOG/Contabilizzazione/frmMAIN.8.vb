@@ -33,7 +33,6 @@ Partial Public Class frmMAIN
                 mBtn.NotificationMarkPosition = eNotificationMarkPosition.TopRight
             Else
                 mBtn.NotificationMarkText = ""
-                mBtn.Text = ""
             End If
 
             ' The ticket button shows the same badge, only smaller.
