@@ -61,7 +61,7 @@ Public Class frmOpzioni
                 Return valoreDefault
             End If
         Else
-            Return True
+            Return valoreDefault
         End If
     End Function
 
