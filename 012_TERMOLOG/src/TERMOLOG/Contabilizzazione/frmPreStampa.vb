@@ -112,9 +112,18 @@ Public Class frmPreStampa
         dlgFile.Filter = Programma.FiltroImmagini("File immagine", True)
         If dlgFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
             NomeImmagine = dlgFile.FileName
-            Dim img As Image = Image.FromFile(NomeImmagine)
-            PictureBox1.Image = img
-            PictureBox1.Update()
+            Dim img As Image = Nothing
+            Dim tmp As Image = Image.FromFile(NomeImmagine)
+            If tmp IsNot Nothing Then
+                img = New Bitmap(tmp)
+                tmp.Dispose()
+            End If
+            If img IsNot Nothing Then
+                Dim vecchia As Image = PictureBox1.Image
+                PictureBox1.Image = img
+                PictureBox1.Update()
+                If vecchia IsNot Nothing Then vecchia.Dispose()
+            End If
         End If
     End Sub
 
