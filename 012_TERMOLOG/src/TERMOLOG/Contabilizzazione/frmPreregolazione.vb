@@ -14,6 +14,7 @@ Public Class frmPreregolazione
     Public Property Sinistro As Boolean
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        Calcola()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
