@@ -51,6 +51,7 @@ Public Class frmSelezionaStagione
     End Sub
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        If cmbStagione.SelectedItem Is Nothing Then Exit Sub
         _GUID_StagioneSelezionata = CType(cmbStagione.SelectedItem, Strumenti.clElementoCombo).GUID
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
