@@ -167,10 +167,12 @@ Partial Public Class frmWizard
 
     Private Sub chkDet_CheckedChanged(sender As Object, e As EventArgs) Handles chkDet.CheckedChanged
         lookupValvola.Visible = chkDet.Checked
+        lookupValvola.Enabled = chkDet.Checked
     End Sub
 
     Private Sub chkVal_CheckedChanged(sender As Object, e As EventArgs) Handles chkVal.CheckedChanged
         lookupDetentore.Visible = chkVal.Checked
+        lookupDetentore.Enabled = chkVal.Checked
     End Sub
 
     Private Sub Wizard1_FinishButtonClick(sender As Object, e As ComponentModel.CancelEventArgs) Handles Wizard1.FinishButtonClick
@@ -481,6 +483,10 @@ Partial Public Class frmWizard
 
         If txtCondominio.Text.Trim = "" Then
             MsgBox("Il nome del condominio è obbligatorio", vbInformation, "Attenzione")
+            Return False
+        End If
+        If chkRad.Checked AndAlso cmbMetodoCalcolo.SelectedIndex = 1 AndAlso lookupRadiatore.RadiatoreSelezionato Is Nothing Then
+            MsgBox("Seleziona un modello di radiatore", vbInformation, "Attenzione")
             Return False
         End If
 
