@@ -102,6 +102,9 @@ Public Class frmAutoUpdate2
                     Loop
                 Catch ex As Exception
                     Debug.Print(ex.Message)
+                    source.Close()
+                    File.Delete(nomeFileSorgente)
+                    Exit For
                 Finally
                     source.Close()
                     source.Dispose()
@@ -125,7 +128,8 @@ Public Class frmAutoUpdate2
             Exit Sub
         End If
 
-        downloadCompletato()
+        ' A failed download still reports its outcome, but records neither the installed marker nor the timings.
+        downloadCompletato(e.Error Is Nothing, e.Error Is Nothing)
 
     End Sub
 
@@ -153,7 +157,7 @@ Public Class frmAutoUpdate2
         ProgressBar1.Value = e.ProgressPercentage
 
     End Sub
-    Private Sub downloadCompletato(Optional ByVal registraTempi As Boolean = True)
+    Private Sub downloadCompletato(Optional ByVal registraTempi As Boolean = True, Optional ByVal scaricato As Boolean = True)
         On Error Resume Next
 
         Application.DoEvents()
@@ -169,7 +173,7 @@ Public Class frmAutoUpdate2
         Dim pInstallato As String = Path.Combine(pPerCreare, "installatoDWH.txt")
 
         If File.Exists(pInstallato) Then File.Delete(pInstallato)
-        File.WriteAllText(pInstallato, pGUIDDownload & "|" & pGetName)
+        If scaricato Then File.WriteAllText(pInstallato, pGUIDDownload & "|" & pGetName)
 
 
         Dim ws As New it.logical.www.ServiceAU
