@@ -83,6 +83,7 @@ Public Class ctrInvolucro_Soffitto
         On Error Resume Next
         ' Skipped while Mostra is loading the controls.
         If pEsci Then Exit Sub
+        If Struttura Is Nothing Then Exit Sub
         Struttura.Codice = txtNome.Text
         Struttura.Verso = cmbVerso.Text
         ' The stored property string has eight ';'-separated fields in this order: insulation
@@ -200,7 +201,7 @@ Public Class ctrInvolucro_Soffitto
     Private Sub cmbIsolante_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbIsolante.SelectedIndexChanged, cmbPosIsolante.SelectedIndexChanged, cmbColore.SelectedIndexChanged, cmbVerso.SelectedIndexChanged, cmbTettoVerde.SelectedIndexChanged, cmbSubStrato.SelectedIndexChanged
         On Error Resume Next
         'Gestione Isolante
-        Dim s As Boolean = Not (cmbIsolante.SelectedIndex = 0)
+        Dim s As Boolean = cmbIsolante.SelectedIndex > 0
         cmbPosIsolante.Enabled = s
         chkCAM.Enabled = s
         chkCambiaColore.Enabled = s
@@ -214,7 +215,7 @@ Public Class ctrInvolucro_Soffitto
         On Error Resume Next
         ' Same rule as on the insulation change, repeated because ticking the colour-change box
         ' alone must also toggle the colour list.
-        Dim s As Boolean = Not (cmbIsolante.SelectedIndex = 0)
+        Dim s As Boolean = cmbIsolante.SelectedIndex > 0
         s = s And chkCambiaColore.Checked
         cmbColore.Enabled = s
         cmbSubStrato.Enabled = chkTettoGiardino.Checked

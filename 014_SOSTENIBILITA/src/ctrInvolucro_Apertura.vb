@@ -59,6 +59,7 @@ Public Class ctrInvolucro_Apertura
         ' Mostra sets pEsci while it fills the controls, so the change events it fires do not
         ' write half-loaded values back into Struttura.
         If pEsci Then Exit Sub
+        If Struttura Is Nothing Then Exit Sub
         '
         Struttura.Codice = txtNome.Text
         Struttura.HDaTerra = txtHTerra.Text
