@@ -577,6 +577,8 @@ Namespace ProgettoSostenibilita
 
 
                     beta_RAD = dR * gr_DEG
+                    ' The call takes the azimuth first and then the tilt, so beta_RAD (here the
+                    ' orientation) and gamma_RAD (here the tilt) go in that order.
                     For j = 0 To 11
                         sole.Calcola_IRRADIANZA_PerBetaGamma(False, j, beta_RAD, gamma_RAD, clProgetto.function_Albedo(clProgetto.E_ALBEDO.Standard), c.Irradiazione_Diffusa_H_2013(j), c.Irradiazione_Diretta_H_2013(j), Nothing)
                     Next
@@ -872,10 +874,10 @@ Namespace ProgettoSostenibilita
         ''' </summary>
         Public Function haGeneratori() As Boolean
             On Error Resume Next
-            If RisultatiAnte.Generatori.Count > 0 Then Return True
-            If RisultatiPost.Generatori.Count > 0 Then Return True
-            If RisultatiAnte.Illuminazione.Count > 0 Then Return True
-            If RisultatiPost.Illuminazione.Count > 0 Then Return True
+            If RisultatiAnte IsNot Nothing AndAlso RisultatiAnte.Generatori.Count > 0 Then Return True
+            If RisultatiPost IsNot Nothing AndAlso RisultatiPost.Generatori.Count > 0 Then Return True
+            If RisultatiAnte IsNot Nothing AndAlso RisultatiAnte.Illuminazione.Count > 0 Then Return True
+            If RisultatiPost IsNot Nothing AndAlso RisultatiPost.Illuminazione.Count > 0 Then Return True
         End Function
 
         ''' <summary>
@@ -884,9 +886,9 @@ Namespace ProgettoSostenibilita
         ''' </summary>
         Public Function haFabbisogni() As Boolean
             On Error Resume Next
-            If RisultatiAnte.QhndT > 0 OrElse RisultatiAnte.QcndT > 0 Then Return True
-            If RisultatiPost.QhndT > 0 OrElse RisultatiPost.QcndT > 0 Then Return True
-            If RisultatiAnte.LitriACS > 0 OrElse RisultatiPost.LitriACS > 0 Then Return True
+            If RisultatiAnte IsNot Nothing AndAlso (RisultatiAnte.QhndT > 0 OrElse RisultatiAnte.QcndT > 0) Then Return True
+            If RisultatiPost IsNot Nothing AndAlso (RisultatiPost.QhndT > 0 OrElse RisultatiPost.QcndT > 0) Then Return True
+            If (RisultatiAnte IsNot Nothing AndAlso RisultatiAnte.LitriACS > 0) OrElse (RisultatiPost IsNot Nothing AndAlso RisultatiPost.LitriACS > 0) Then Return True
         End Function
         ''' <summary>
         ''' True when any generator in either result set supplies hot water. A missing result set is
@@ -979,7 +981,7 @@ Namespace ProgettoSostenibilita
                 If reader.Name = "S23" Then Sostenibilita_RiduzioneH_start = Val(reader.ReadElementString)
                 If reader.Name = "S24" Then Sostenibilita_RiduzioneH_end = Val(reader.ReadElementString)
                 If reader.Name = "S25" Then Sostenibilita_RiduzioneHC = CBool(reader.ReadElementString)
-                If reader.Name = "S27" Then Sostenibilita_OreLuci = CSng(reader.ReadElementString) Else Sostenibilita_OreLuci = 6
+                If reader.Name = "S27" Then Sostenibilita_OreLuci = Val(reader.ReadElementString) Else Sostenibilita_OreLuci = 6
                 If reader.Name = "S28" Then Sostenibilita_Luci = CByte(reader.ReadElementString)
 
 
@@ -1014,18 +1016,18 @@ Namespace ProgettoSostenibilita
                 If reader.Name = "S36" Then Sostenibilita_OreACS4 = Val(reader.ReadElementString) Else Sostenibilita_OreACS4 = 22
                 If reader.Name = "S37" Then Sostenibilita_Ombre = CBool(reader.ReadElementString) Else Sostenibilita_Ombre = True
 
-                If reader.Name = "S38" Then Costo_Cappotto = CSng(reader.ReadElementString) Else Costo_Cappotto = 195
-                If reader.Name = "S39" Then Costo_Colonnine = CSng(reader.ReadElementString) Else Costo_Colonnine = 2000
-                If reader.Name = "S40" Then Costo_Fotovoltaico = CSng(reader.ReadElementString) Else Costo_Fotovoltaico = 2400
-                If reader.Name = "S41" Then Costo_Relamping = CSng(reader.ReadElementString) Else Costo_Relamping = 5
-                If reader.Name = "S42" Then Costo_Schermatura = CSng(reader.ReadElementString) Else Costo_Schermatura = 780
-                If reader.Name = "S43" Then Costo_SolareTermico = CSng(reader.ReadElementString) Else Costo_SolareTermico = 1200
-                If reader.Name = "S44" Then Costo_Ventilata = CSng(reader.ReadElementString) Else Costo_Ventilata = 150
-                If reader.Name = "S45" Then Costo_TettoVerde = CSng(reader.ReadElementString) Else Costo_TettoVerde = 150
-                If reader.Name = "S46" Then Costo_Generatore = CSng(reader.ReadElementString) Else Costo_Generatore = 300
-                If reader.Name = "S47" Then Costo_CappottoPav = CSng(reader.ReadElementString) Else Costo_CappottoPav = 144
-                If reader.Name = "S48" Then Costo_CappottoSof = CSng(reader.ReadElementString) Else Costo_CappottoSof = 276
-                If reader.Name = "S49" Then Costo_CappottoCop = CSng(reader.ReadElementString) Else Costo_CappottoCop = 300
+                If reader.Name = "S38" Then Costo_Cappotto = Val(reader.ReadElementString) Else Costo_Cappotto = 195
+                If reader.Name = "S39" Then Costo_Colonnine = Val(reader.ReadElementString) Else Costo_Colonnine = 2000
+                If reader.Name = "S40" Then Costo_Fotovoltaico = Val(reader.ReadElementString) Else Costo_Fotovoltaico = 2400
+                If reader.Name = "S41" Then Costo_Relamping = Val(reader.ReadElementString) Else Costo_Relamping = 5
+                If reader.Name = "S42" Then Costo_Schermatura = Val(reader.ReadElementString) Else Costo_Schermatura = 780
+                If reader.Name = "S43" Then Costo_SolareTermico = Val(reader.ReadElementString) Else Costo_SolareTermico = 1200
+                If reader.Name = "S44" Then Costo_Ventilata = Val(reader.ReadElementString) Else Costo_Ventilata = 150
+                If reader.Name = "S45" Then Costo_TettoVerde = Val(reader.ReadElementString) Else Costo_TettoVerde = 150
+                If reader.Name = "S46" Then Costo_Generatore = Val(reader.ReadElementString) Else Costo_Generatore = 300
+                If reader.Name = "S47" Then Costo_CappottoPav = Val(reader.ReadElementString) Else Costo_CappottoPav = 144
+                If reader.Name = "S48" Then Costo_CappottoSof = Val(reader.ReadElementString) Else Costo_CappottoSof = 276
+                If reader.Name = "S49" Then Costo_CappottoCop = Val(reader.ReadElementString) Else Costo_CappottoCop = 300
 
                 If reader.Name = "S50" Then Costo_CappottoAuto = CBool(reader.ReadElementString) Else Costo_CappottoAuto = True
                 If reader.Name = "S51" Then Costo_ColonnineAuto = CBool(reader.ReadElementString) Else Costo_ColonnineAuto = True
@@ -1064,7 +1066,7 @@ Namespace ProgettoSostenibilita
                 If Sostenibilita_RiduzioneHC_gg.Count < 11 Then
                     Sostenibilita_RiduzioneHC_gg = New List(Of clSostenibilita_Giorni)
                     For i As Integer = 1 To 12
-                        Sostenibilita_RiduzioneHC_gg.Add(New clSostenibilita_Giorni(Val(reader.ReadElementString), i))
+                        Sostenibilita_RiduzioneHC_gg.Add(New clSostenibilita_Giorni(0, i))
                     Next
                 End If
             End If
