@@ -91,7 +91,10 @@ Public Class clSostenibilita_Colonnina
             .NumMedioRicariche = NumMedioRicariche
             For i As Integer = 0 To 11
                 .Energia(i) = Energia(i)
+                .Q(i) = Q(i)
+                .tRic(i) = tRic(i)
             Next
+            .foto = foto
         End With
         Return _dispositivo
     End Function
