@@ -104,6 +104,8 @@ Public Class clSostenibilita_Converti
         Else
             risultati = Me.sostenibilita.RisultatiPost
         End If
+        ' The generators always come from the chosen state, before the fallback below.
+        Dim generatori As List(Of clSostenibilita_Generatore) = risultati.Generatori
         ' When the post-works results have no wall dictionary, every structure and window falls
         ' back to the existing-state results.
         If statodifatto = False AndAlso risultati.dizioPareti Is Nothing Then
@@ -257,7 +259,7 @@ Public Class clSostenibilita_Converti
         End If
         ' When the selected results list generators, the three default systems are dropped and
         ' rebuilt per generator below. Otherwise the defaults remain.
-        If risultati.Generatori IsNot Nothing AndAlso risultati.Generatori.Count > 0 Then
+        If generatori IsNot Nothing AndAlso generatori.Count > 0 Then
             clGlobal.edificio.SistemiImpiantistici_H.Clear()
             clGlobal.edificio.SistemiImpiantistici_W.Clear()
             clGlobal.edificio.SistemiImpiantistici_C.Clear()
@@ -267,10 +269,10 @@ Public Class clSostenibilita_Converti
 
         Dim genConversione As clGeneratoreBase_XML = Nothing
 
-        ' Generators are always read from RisultatiPost, even for the existing state. Whether the
-        ' default systems were cleared above depends on the selected results instead.
-        If sostenibilita.RisultatiPost.Generatori IsNot Nothing Then
-            For Each generatoreS As clSostenibilita_Generatore In sostenibilita.RisultatiPost.Generatori
+        ' Generators are read from the selected results, the same ones that decided whether the
+        ' default systems were cleared above.
+        If generatori IsNot Nothing Then
+            For Each generatoreS As clSostenibilita_Generatore In generatori
                 Dim generatoreD As New clGeneratore_DB(folderTemp)
                 generatoreD.GUIDCentraleTermica = ""
 
@@ -360,12 +362,17 @@ Public Class clSostenibilita_Converti
                                 gen.SalvaXML(generatoreD.GUID_XML)
                                 genConversione = gen
                             Case 4, 5
-                                ' This branch writes no record to the report database. The
-                                ' generator is stored only by the XML save after the outer Select.
+                                ' The generator XML is saved after the outer Select.
                                 genConversione = New clPompaDiCalore(folderTemp, "", clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H)
                                 CType(genConversione, clPompaDiCalore).TipoPozzoCaldo_RISC = clPompaDiCalore.e_Tipo_PozzoCaldo.Acqua
                                 CType(genConversione, clPompaDiCalore).TipoFunzionamento = clPompaDiCalore.E_TipoFunzionamento.riscaldamentoIverno
                                 CType(genConversione, clPompaDiCalore).TemperaturaMandataProgetto = 50
+                                CType(genConversione, clPompaDiCalore).NomeGeneratore = generatoreS.Nome
+                                generatoreD.Categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
+                                generatoreD.NomeGeneratore = generatoreS.Nome
+                                generatoreD.Priorita = 1
+                                generatoreD.boolAlternato = False
+                                generatoreD.writeOnDB(connRel)
                         End Select
 
                     Case 3
@@ -377,6 +384,11 @@ Public Class clSostenibilita_Converti
                         If raffPres Then
                             centrale_C = New cl_SistemaImpiantistico_C(cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.PompaDiCalore)
                             clGlobal.edificio.SistemiImpiantistici_C.Add(centrale_C)
+                        End If
+
+                        If acsPres Then
+                            centrale_W = New cl_SistemaImpiantistico_W()
+                            clGlobal.edificio.SistemiImpiantistici_W.Add(centrale_W)
                         End If
 
 
@@ -494,7 +506,7 @@ Public Class clSostenibilita_Converti
         ' The zone branches are rebuilt once per heating system. Hot-water and cooling always use
         ' the first system of their kind. Only the first call, with n = 0, passes False as the
         ' last argument. The zone is then written again.
-        If risultati.Generatori IsNot Nothing AndAlso risultati.Generatori.Count > 0 Then
+        If generatori IsNot Nothing AndAlso generatori.Count > 0 Then
             id_SI_H = ""
             id_SI_W = ""
             id_SI_C = ""
