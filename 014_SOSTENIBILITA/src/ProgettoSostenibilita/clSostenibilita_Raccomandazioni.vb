@@ -915,6 +915,7 @@ Namespace ProgettoSostenibilita
             ' If the reader is not on an rr element, nothing is read and the reader is not moved.
             If reader.Name <> "rr" Then Exit Sub
 
+            Dim vuoto As Boolean = reader.IsEmptyElement
             reader.ReadStartElement()
 
             ' The loop runs while the current node is named r, so each entry's ReadXml must leave
@@ -929,8 +930,9 @@ Namespace ProgettoSostenibilita
 
             End While
 
-            ' Consumes the closing rr tag. If this fails, the error is skipped.
-            reader.ReadEndElement()
+            ' Consumes the closing rr tag, which an empty rr element does not have. If this fails,
+            ' the error is skipped.
+            If Not vuoto Then reader.ReadEndElement()
 
         End Sub
 
