@@ -81,6 +81,8 @@ Public Class clSostenibilita_SolareFv
         With _dispositivo
             .GUID = GUID
             .Nome = Nome
+            .Tecnologia = Tecnologia
+            .Potenza = Potenza
             .Tipo = Tipo
             .Connessione = Connessione
             .efficienza = efficienza
