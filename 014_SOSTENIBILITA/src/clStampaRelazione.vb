@@ -60,6 +60,7 @@ Public Class clStampaRelazione
 
         If IO.File.Exists(nomeFileFinale) Then IO.File.Delete(nomeFileFinale)
         docfinale.Save(nomeFileFinale)
+        docfinale.Close()
 
     End Sub
 
@@ -93,6 +94,7 @@ Public Class clStampaRelazione
 
         If IO.File.Exists(nomeFileFinale) Then IO.File.Delete(nomeFileFinale)
         docfinale.Save(nomeFileFinale)
+        docfinale.Close()
 
     End Sub
 
@@ -1010,7 +1012,7 @@ CreateDoc:
         filerelazione.MailMerge.ExecuteNestedGroup(dspadri, keys)
 
         Dim compila As Boolean
-        compilaTabellaImmagini(filerelazione, True, -1, "Par08", compila)
+        compilaTabellaImmagini(filerelazione, False, 7, -1, "Par08", compila)
 
         dspadri = New DataSet
         dspadri.Tables.Add("Cap08")
@@ -1703,6 +1705,9 @@ ponte:
         g.DrawLine(p, 0, immagine.Height - 1, immagine.Width - 1, immagine.Height - 1)
         g.DrawLine(p, 0, 0, 0, immagine.Height - 1)
         g.DrawLine(p, immagine.Width - 1, 0, immagine.Width - 1, immagine.Height - 1)
+
+        p.Dispose()
+        g.Dispose()
 
         Return immagine
 
