@@ -202,11 +202,11 @@ Public Class clStrutture
             archivio = New clStrutture
             archivio.Add(New clStruttura("Pavimento 30 cm", 30.0, archivio.Count + 1))
             archivio.Add(New clStruttura("Pavimento 40 cm", 40.0, archivio.Count + 1))
-            archivio.Add(New clStruttura("Pavimento 50 cm", 20.0, archivio.Count + 1))
+            archivio.Add(New clStruttura("Pavimento 50 cm", 50.0, archivio.Count + 1))
             archivio.Add(New clStruttura("Soffitto 30 cm", 30.0, archivio.Count + 1))
             archivio.Add(New clStruttura("Soffitto 40 cm", 40.0, archivio.Count + 1))
-            archivio.Add(New clStruttura("Soffitto 50 cm", 20.0, archivio.Count + 1))
-            archivio.Add(New clStruttura("Copertura 30 cm", 20.0, archivio.Count + 1))
+            archivio.Add(New clStruttura("Soffitto 50 cm", 50.0, archivio.Count + 1))
+            archivio.Add(New clStruttura("Copertura 30 cm", 30.0, archivio.Count + 1))
             archivio.Salva("solai")
         End If
         If Not EsisteArchivio("generatori") Then
@@ -269,8 +269,9 @@ Public Class clStruttureS
         If Not File.Exists(nomeFile(tipo)) Then Exit Sub
         Dim prefs As clStruttureS
         prefs = Deserialize(File.ReadAllText(nomeFile(tipo)))
-        ' Loaded entries are appended to the current contents. This list is not cleared first, so
-        ' loading twice gives duplicate entries.
+        ' Loaded entries replace the current contents. Clearing only after the file has been read
+        ' and parsed means a read or parse exception leaves the current contents untouched.
+        Me.Clear()
         For Each p In prefs
             Me.Add(p.Clone)
         Next
