@@ -34,7 +34,7 @@ Public Class ctrCommento
         ' even if an earlier step failed.
         On Error Resume Next
 
-        If Oggetto Is Nothing Then Exit Sub
+        If Oggetto Is Nothing OrElse Not Oggetto.IsCommento() Then Exit Sub
 
         ' The object is made current in ig1 before the name is written and the selection list is
         ' rebuilt.
@@ -224,7 +224,8 @@ Public Class ctrCommento
                     Registra()
                 End If
             Case sender Is btnColoreTesto
-                ColorDialog1.Color = CType(Oggetto.Grafica.BrushTesto, SolidBrush).Color
+                Dim sbTesto As SolidBrush = TryCast(Oggetto.Grafica.BrushTesto, SolidBrush)
+                If sbTesto IsNot Nothing Then ColorDialog1.Color = sbTesto.Color
                 If ColorDialog1.ShowDialog = DialogResult.OK Then
                     Oggetto.Grafica.BrushTesto = New SolidBrush(ColorDialog1.Color)
                     btnColoreTesto.BackColor = ColorDialog1.Color
