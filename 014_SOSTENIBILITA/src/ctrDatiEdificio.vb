@@ -120,6 +120,7 @@ Public Class ctrDatiEdificio
                 If txtVol.Enabled Then txtVol.Focus()
         End Select
         sistemaSimboli()
+        Registra()
     End Sub
 
     Private Sub txtSup_TextChanged(sender As Object, e As EventArgs) Handles txtSup.TextChanged, cmbIntervento.SelectedIndexChanged, cmbSerramenti.SelectedIndexChanged, cmbEdficio.SelectedIndexChanged, cmbCostruzione.SelectedIndexChanged, cmbDestinazioneUso.SelectedIndexChanged, cmbACS.SelectedIndexChanged, cmbIsolamento.SelectedIndexChanged, txtNumUnita.ValueChanged, txtVol.TextChanged, cmbSchermature.SelectedIndexChanged, cmbLuci.SelectedIndexChanged, txtACS.ValueChanged
