@@ -223,8 +223,7 @@ Public Class ctrDatiEdificio_AltriDati
     End Sub
 
     ''' <summary>
-    ''' This handler updates the label only and does not call Registra. The shading value is written
-    ''' on the next save triggered by another control.
+    ''' This handler updates the label and calls Registra, so the shading value is stored at once.
     ''' </summary>
     Private Sub TrackBarSchermature_ValueChanged(sender As Object, e As EventArgs) Handles TrackBarSchermature.ValueChanged
         Select Case TrackBarSchermature.Value
@@ -244,6 +243,7 @@ Public Class ctrDatiEdificio_AltriDati
                 Label1.Text = "Tenda interna"
         End Select
         centraLabel(Label1)
+        Registra()
 
     End Sub
 
