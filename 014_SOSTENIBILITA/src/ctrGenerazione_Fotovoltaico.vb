@@ -164,10 +164,10 @@ Public Class ctrGenerazione_Fotovoltaico
                 cmbConnessione.SelectedIndex = s(2)
                 cmbVentilazione.SelectedIndex = s(3)
                 cmbFile.SelectedIndex = s(4)
-                txtCapacita.Text = s(5)
-                txtBatterie.Text = s(6)
-                txtGamma.Text = s(7)
-                txtBeta.Text = s(8)
+                txtCapacita.Text = Val(s(5)).ToString
+                txtBatterie.Text = Val(s(6)).ToString
+                txtGamma.Text = Val(s(7)).ToString
+                txtBeta.Text = Val(s(8)).ToString
                 chkOrientamento.Checked = s(9) = "1"
 
             End If
@@ -194,6 +194,8 @@ Public Class ctrGenerazione_Fotovoltaico
 
         If txtCapacita.Focused Then Return True
         If txtBatterie.Focused Then Return True
+        If txtGamma.Focused Then Return True
+        If txtBeta.Focused Then Return True
 
         Return False
     End Function
@@ -211,6 +213,9 @@ Public Class ctrGenerazione_Fotovoltaico
 
         txtCapacita.Text = "0"
         txtBatterie.Text = "0"
+        txtGamma.Text = "0"
+        txtBeta.Text = "0"
+        chkOrientamento.Checked = False
 
         cmbStato.Enabled = (frmMain.ilProgetto.Sostenibilita_TipoIntervento <> eTipoIntervento.Rinnovamento)
         ' Under Rinnovamento the state is forced to index 1 ("Nuovo") and locked. Otherwise it
