@@ -154,8 +154,8 @@ Public Class ctrGenerazione_SolareTermico
                 cmbRegACS.SelectedIndex = vParti(5)
                 cmbFile.SelectedIndex = vParti(6)
 
-                txtGamma.Text = vParti(7)
-                txtBeta.Text = vParti(8)
+                txtGamma.Text = Val(vParti(7)).ToString()
+                txtBeta.Text = Val(vParti(8)).ToString()
                 chkOrientamento.Checked = (vParti(9) = "1")
             End If
         End If
@@ -173,6 +173,8 @@ Public Class ctrGenerazione_SolareTermico
         If cmbRegCir.Focused Then Return True
         If cmbRegACS.Focused Then Return True
         If cmbFile.Focused Then Return True
+        If txtGamma.Focused Then Return True
+        If txtBeta.Focused Then Return True
         Return False
     End Function
     Public Sub Reset()
@@ -180,7 +182,10 @@ Public Class ctrGenerazione_SolareTermico
         txtNome.Text = ""
         cmbTipologia.SelectedIndex = -1
         cmbStato.SelectedIndex = -1
-
+        cmbServizi.SelectedIndex = -1
+        txtGamma.Text = ""
+        txtBeta.Text = ""
+        chkOrientamento.Checked = False
 
         cmbAccumulo.SelectedIndex = -1
         cmbRegCir.SelectedIndex = -1
