@@ -233,6 +233,11 @@ Public Class ctrGenerazione_generazione
         cmbTipoGeneratore.SelectedIndex = -1
         cmbCombustibile.SelectedIndex = -1
         txtPotenza.Text = 0
+        txtCOP.Text = 0
+        txtEER.Text = 0
+        txtPotenzaFreddo.Text = 0
+        cmbTipoSonda.SelectedIndex = -1
+        cmbTipoTerreno.SelectedIndex = -1
         cmbServizi.SelectedIndex = -1
         chkValvole.Checked = False
         cmbStato.Enabled = frmMain.ilProgetto.Sostenibilita_TipoIntervento <> 0
@@ -360,6 +365,8 @@ Public Class ctrGenerazione_generazione
             End Select
         End If
 
+        cmbTerminale_SelectedIndexChanged(cmbTerminale, EventArgs.Empty)
+
     End Sub
 
     Private Sub cmbTipoSonda_SelectionChangeCommitted(sender As Object, e As System.EventArgs) Handles cmbTipoSonda.SelectionChangeCommitted
@@ -478,7 +485,7 @@ Public Class ctrGenerazione_generazione
         On Error Resume Next
 
         ' Warns for heat pump types 3-6 with radiators (1) or radiant panels plus bathroom
-        ' radiators (2). It is evaluated only when the terminal changes.
+        ' radiators (2). It is evaluated when the terminal or the generator type changes.
         Dim wwarning As Boolean = cmbTipoGeneratore.SelectedIndex >= 3 And cmbTipoGeneratore.SelectedIndex <= 6
         wwarning = wwarning And (cmbTerminale.SelectedIndex = 1 Or cmbTerminale.SelectedIndex = 2)
 
