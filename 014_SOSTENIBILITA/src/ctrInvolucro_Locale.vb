@@ -46,7 +46,7 @@ Public Class ctrInvolucro_Locale
         ' A failing step resumes at the next one, so Modificato is still cleared at the end.
         On Error Resume Next
 
-        If Me.Struttura Is Nothing Then
+        If Me.Struttura Is Nothing OrElse Me.Struttura.islocale = False Then
             Exit Sub
         End If
 
