@@ -200,7 +200,11 @@ Public Class ctrInvolucro_Parete
 
             Me.cmbVentilata_Ancoraggio.SelectedIndex = CInt(s(6))
             Me.cmbVentilata_Intercapedine.SelectedIndex = CInt(s(7))
-            Me.cmbVentilata_Rivestimento.SelectedIndex = CInt(s(8))
+            If s.Length > 8 Then
+                Me.cmbVentilata_Rivestimento.SelectedIndex = CInt(s(8))
+            Else
+                Me.cmbVentilata_Rivestimento.SelectedIndex = -1
+            End If
         End If
 
         pEsci = False
@@ -254,9 +258,9 @@ Public Class ctrInvolucro_Parete
     Private Sub cmbIsolante_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbIsolante.SelectedIndexChanged, cmbPosIsolante.SelectedIndexChanged, cmbColore.SelectedIndexChanged, cmbVentilata_Ancoraggio.SelectedIndexChanged, cmbVentilata_Intercapedine.SelectedIndexChanged, cmbVentilata_Rivestimento.SelectedIndexChanged, cmbVerso.SelectedIndexChanged
         On Error Resume Next
 
-        ' Index 0 is "Nessun cappotto". A value of -1, meaning nothing selected, also counts as
-        ' insulated here.
-        Dim b1 As Boolean = (Me.cmbIsolante.SelectedIndex <> 0)
+        ' Index 0 is "Nessun cappotto". A value of -1, meaning nothing selected, counts as not
+        ' insulated too.
+        Dim b1 As Boolean = (Me.cmbIsolante.SelectedIndex > 0)
         Me.cmbPosIsolante.Enabled = b1
         chkCAM.Enabled = b1
         chkCambiaColore.Enabled = b1
@@ -270,7 +274,7 @@ Public Class ctrInvolucro_Parete
 
     Private Sub chkCAM_CheckedChanged(sender As Object, e As EventArgs) Handles chkCAM.CheckedChanged, chkVentilata.CheckedChanged, chkCambiaColore.CheckedChanged
         On Error Resume Next
-        Dim b1 As Boolean = (Me.cmbIsolante.SelectedIndex <> 0)
+        Dim b1 As Boolean = (Me.cmbIsolante.SelectedIndex > 0)
         b1 = b1 And chkCambiaColore.Checked
         Me.cmbColore.Enabled = b1
 
