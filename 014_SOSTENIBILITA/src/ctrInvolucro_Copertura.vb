@@ -240,8 +240,8 @@ Public Class ctrInvolucro_Copertura
         'anche il combo_cappotto
         On Error Resume Next
         ' Index 0 is "Nessun cappotto", so position, CAM and colour change are disabled when there
-        ' is no insulation.
-        Dim bln As Boolean = (cmbIsolante.SelectedIndex <> 0)
+        ' is no insulation, and also when none is selected (-1).
+        Dim bln As Boolean = (cmbIsolante.SelectedIndex > 0)
         cmbPosIsolante.Enabled = bln
         chkCAM.Enabled = bln
         chkCambiaColore.Enabled = bln
@@ -252,7 +252,7 @@ Public Class ctrInvolucro_Copertura
     End Sub
     Private Sub chkCAM_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkCAM.CheckedChanged, chkCambiaColore.CheckedChanged
         On Error Resume Next
-        Dim bln As Boolean = (cmbIsolante.SelectedIndex <> 0) And Me.chkCambiaColore.Checked
+        Dim bln As Boolean = (cmbIsolante.SelectedIndex > 0) And Me.chkCambiaColore.Checked
         cmbColore.Enabled = bln
         Registra()
     End Sub

@@ -226,9 +226,9 @@ Public Class ctrInvolucro_Pavimento
         cmbVerso.SelectedIndexChanged
 
         On Error Resume Next
-        ' The conversion from Integer gives False only for index 0 ("Nessun cappotto"). Any other
-        ' index, including -1, gives True.
-        Dim ok As Boolean = cmbIsolante.SelectedIndex
+        ' Index 0 ("Nessun cappotto") and -1 (nothing selected) give False. Any other
+        ' index gives True.
+        Dim ok As Boolean = cmbIsolante.SelectedIndex > 0
         cmbPosIsolante.Enabled = ok
 
         chkCAM.Enabled = ok
@@ -243,7 +243,7 @@ Public Class ctrInvolucro_Pavimento
 
     Private Sub chkCAM_CheckedChanged(sender As Object, e As EventArgs) Handles chkCAM.CheckedChanged, chkCambiaColore.CheckedChanged
         On Error Resume Next
-        Dim ok As Boolean = cmbIsolante.SelectedIndex
+        Dim ok As Boolean = cmbIsolante.SelectedIndex > 0
         ok = ok And chkCambiaColore.Checked
         cmbColore.Enabled = ok
         Registra()
