@@ -78,10 +78,15 @@ Public Class ctrPannelloComandi_ArchivioStrutture
     Public Sub New_Load(ByVal _tipo As String)
         On Error Resume Next
 
-        tipo = _tipo
         ' A new collection is loaded, so unsaved rows are dropped.
-        Strutture = New clStrutture
-        Strutture.Carica(tipo)
+        Dim nuoveStrutture As New clStrutture
+        nuoveStrutture.Carica(_tipo)
+        If Err.Number <> 0 Then
+            MsgBox("Impossibile caricare l'archivio", MsgBoxStyle.Exclamation, "Attenzione")
+            Exit Sub
+        End If
+        tipo = _tipo
+        Strutture = nuoveStrutture
 
 
         DataGridView1.DataSource = Strutture
@@ -163,7 +168,12 @@ Public Class ctrPannelloComandi_ArchivioStrutture
     Private Sub btnSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalva.Click
         On Error Resume Next
         If Not Controlla() Then Exit Sub
+        Err.Clear()
         Registra()
+        If Err.Number <> 0 Then
+            MsgBox("Impossibile registrare le strutture", MsgBoxStyle.Exclamation, "Attenzione")
+            Exit Sub
+        End If
         ' The panel is hidden, not disposed, so New_Load can fill it again.
         Me.Visible = False
     End Sub
@@ -188,7 +198,12 @@ Public Class ctrPannelloComandi_ArchivioStrutture
     Private Sub btnChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChiudi.Click
         On Error Resume Next
         If Not Controlla() Then Exit Sub
+        Err.Clear()
         Registra()
+        If Err.Number <> 0 Then
+            MsgBox("Impossibile registrare le strutture", MsgBoxStyle.Exclamation, "Attenzione")
+            Exit Sub
+        End If
 
         Me.Visible = False
 
