@@ -46,9 +46,15 @@ Public Class ctrPannelloComandi_ArchivioStruttureS
     ''' </summary>
     Public Sub New_Load(ByVal _tipo As String)
         On Error Resume Next
+        ' A list that fails to load is not bound, so closing cannot save it over the archive.
+        Dim nuoveStrutture As New clStruttureS
+        nuoveStrutture.Carica(_tipo)
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, vbExclamation, "Attenzione")
+            Exit Sub
+        End If
         tipo = _tipo
-        StruttureS = New clStruttureS
-        StruttureS.Carica(tipo)
+        StruttureS = nuoveStrutture
         DataGridView1.DataSource = StruttureS
 
         DataGridView1.Columns(0).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
@@ -90,8 +96,8 @@ Public Class ctrPannelloComandi_ArchivioStruttureS
 
         Dim strNome As New List(Of String)
         For Each s As clStrutturaS In StruttureS
-            ' A row is rejected only when both L and H are zero or negative. L=0 with H=50 passes.
-            If s.L <= 0 AndAlso s.H <= 0 Then
+            ' A row is rejected when either L or H is zero or negative.
+            If s.L <= 0 OrElse s.H <= 0 Then
                 MsgBox("Le dimensioni non possono essere nulle", vbInformation, "Attenzione")
                 Return False
             End If
@@ -141,7 +147,12 @@ Public Class ctrPannelloComandi_ArchivioStruttureS
 
     Private Sub btnSalva_Click(sender As Object, e As System.EventArgs) Handles btnSalva.Click
         On Error Resume Next
+        If Not Controlla() Then Exit Sub
         Registra()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, vbExclamation, "Attenzione")
+            Exit Sub
+        End If
         Me.Visible = False
     End Sub
 
@@ -169,6 +180,10 @@ Public Class ctrPannelloComandi_ArchivioStruttureS
 
 
         Registra()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, vbExclamation, "Attenzione")
+            Exit Sub
+        End If
         Me.Visible = False
 
         If CreatoElemento Then
