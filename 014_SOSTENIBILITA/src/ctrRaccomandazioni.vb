@@ -174,7 +174,7 @@ Public Class ctrRaccomandazioni
         n = 0
         For i = 0 To raccomandazioni.count - 1
             If raccomandazioni.Item(i).Ambito = Ambito Then
-                If n = 0 Then n = i
+                If ar.Count = 0 Then n = i
                 ar.Add(raccomandazioni.Item(i))
             End If
         Next
@@ -223,6 +223,7 @@ Public Class ctrRaccomandazioni
         f = New frmRaccomandazioni()
         f.Ambito = Ambito
         f.ShowDialog()
+        f.Dispose()
 
         Call New_Load()
 
