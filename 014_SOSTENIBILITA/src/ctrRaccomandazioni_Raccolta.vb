@@ -86,12 +86,18 @@ Public Class ctrRaccomandazioni_Raccolta
         ' new area.
         If Not Me.CtrRaccomandazioni1.raccomandazioni Is Nothing Then
             If Me.CtrRaccomandazioni1.Modificato Then
+                Err.Clear()
                 Me.CtrRaccomandazioni1.Registra()
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+                    Exit Sub
+                End If
             End If
         End If
 
         Dim ambitoSelezionato As Integer = e.Node.Tag
 
+        Me.Ambito = CType(ambitoSelezionato, ProgettoSostenibilita.clSostenibilita_Raccomandazione.E_AMBITO)
         Me.CtrRaccomandazioni1.Ambito = ambitoSelezionato
         Me.CtrRaccomandazioni1.raccomandazioni = frmMain.ilProgetto.Raccomandazioni
         Me.CtrRaccomandazioni1.New_Load()
