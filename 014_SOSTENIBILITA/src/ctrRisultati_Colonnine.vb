@@ -37,6 +37,7 @@ Public Class ctrRisultati_Colonnine
                     pMRic += p.NumMedioRicariche
                     pTR += p.TRicarica
                 Next
+                pTR = pTR / .Colonnine.Count
                 ' Safe to index 0 here because the list is not empty; the title uses only the
                 ' first point.
                 Me.CtrRisultati_Titolo1.Titolo = "Colonnine di ricarica: " & .Colonnine(0).DescrizioneVeloce
@@ -44,15 +45,15 @@ Public Class ctrRisultati_Colonnine
 
                 Me.lblEnergia.Text = pEnergiaAnnuale.ToString("N2")
                 Me.lblRicariche.Text = pMRic.ToString("N1")
-                ' All three figures are totals over every point; none is divided by the count.
+                ' Energy and recharges are totals over every point; the time is the average per point.
                 Me.lblTmedio.Text = pTR.ToString("N1")
 
                 Dim Series1 As New DataVisualization.Charting.Series
                 Series1.ChartType = DataVisualization.Charting.SeriesChartType.Doughnut
                 Series1.BorderWidth = 1
-                Series1.Points.AddXY(1, 24)
-                ' The ring share of the green slice is pTR / (24 + pTR); for example 6 hours fills
-                ' 6 / 30 = 20%.
+                Series1.Points.AddXY(1, Math.Max(0, 24 - pTR))
+                ' The ring share of the green slice is pTR / 24; for example 6 hours fills
+                ' 6 / 24 = 25%, and 24 hours or more fill the ring.
                 Series1.Points.AddXY(2, pTR)
                 Series1.Points(0).Color = Color.Silver
                 Series1.Points(1).Color = Color.FromArgb(148, 193, 31)
@@ -78,6 +79,7 @@ Public Class ctrRisultati_Colonnine
         Dim img As New Bitmap(Me.Width, pRect.Height)
         Me.DrawToBitmap(img, pRect)
         img.Save(percorso, System.Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
 
         Me.PictureBox1.BringToFront()
     End Sub
