@@ -242,6 +242,7 @@ Public Class ctrRisultati_Consumi
         Dim bmp As New Drawing.Bitmap(Me.Width, rect.Height)
         Me.DrawToBitmap(bmp, rect)
         bmp.Save(percorsoImmagine, System.Drawing.Imaging.ImageFormat.Png)
+        bmp.Dispose()
 
 
         lblDeltaEnel.BringToFront()
