@@ -177,10 +177,11 @@ Public Class ctrRisultati_Edificio
 
         ' The capture leaves out the height of the details/recommendations bar.
         Dim src As Rectangle = New Rectangle(xSource, ySource, Me.DisplayRectangle.Width, Me.DisplayRectangle.Height - CtrRisultati_DettagliERaccomandazioni1.Height)
-        Dim myBitmap As New Bitmap(Me.Width, src.Height)
-        Me.DrawToBitmap(myBitmap, src)
-        ' The same file name is overwritten on every call.
-        myBitmap.Save(nomeFile, ImageFormat.Png)
+        Using myBitmap As New Bitmap(Me.Width, src.Height)
+            Me.DrawToBitmap(myBitmap, src)
+            ' The same file name is overwritten on every call.
+            myBitmap.Save(nomeFile, ImageFormat.Png)
+        End Using
 
         ' The delta labels go back in front of the charts after the capture.
         lblDeltaH.BringToFront()
