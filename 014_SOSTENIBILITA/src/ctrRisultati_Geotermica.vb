@@ -127,6 +127,7 @@ Public Class ctrRisultati_Geotermica
 
         Me.DrawToBitmap(oImg, Area)
         oImg.Save(destimg, Imaging.ImageFormat.Png)
+        oImg.Dispose()
 
     End Sub
 
