@@ -111,6 +111,7 @@ Public Class ctrRisultati_Illuminazione
         Dim ImmagineRiassunto As New Bitmap(Me.Width, Dimensioni.Height)
         Me.DrawToBitmap(ImmagineRiassunto, Dimensioni)
         ImmagineRiassunto.Save(cFileImmagine, System.Drawing.Imaging.ImageFormat.Png)
+        ImmagineRiassunto.Dispose()
         lblPerc.BringToFront()
     End Sub
 #End Region
