@@ -125,10 +125,10 @@ Public Class ctrRisultati_ImpattoAmbientale
         ' px gauge puts the line at 102 px from its left edge. With no surface the value stays 0.
         If frmMain.ilProgetto.Sostenibilita_SupUtile > 0 Then valorePercentuale = CSng(Co2tot / frmMain.ilProgetto.Sostenibilita_SupUtile)
         If valorePercentuale > 100 Then valorePercentuale = 100       'evita di uscire dalla scala
+        If valorePercentuale < 0 Then valorePercentuale = 0
         posizione = valorePercentuale * pctGauge.Width / 100
         LineLeft = pctGauge.Left + posizione
         LineCO2.Left = CInt(LineLeft)
-        If valorePercentuale < 0 Then valorePercentuale = 0
 
 
 
@@ -262,6 +262,7 @@ Public Class ctrRisultati_ImpattoAmbientale
         Dim bmp As New Bitmap(Me.Width, progettoRec.Height)
         Me.DrawToBitmap(bmp, progettoRec)
         bmp.Save(percorso, Imaging.ImageFormat.Png)
+        bmp.Dispose()
         LineCO2.BringToFront()
     End Sub
     Private Sub sceltoElemento(ByVal sender As Object, ByVal e As System.EventArgs)
