@@ -27,8 +27,7 @@ Public Class ctrRisultati_Interventi
         Dim dizioItem As Generic.KeyValuePair(Of String, ProgettoSostenibilita.clSostenibilita_Intervento)
         Dim oIntervento As ProgettoSostenibilita.clSostenibilita_Intervento
 
-        ' Repainting stays suspended from here until RicalcolaLayout calls EndUpdate, which
-        ' happens when the header is toggled open.
+        ' Repainting stays suspended from here until the EndUpdate at the end of this method.
         ListView1.BeginUpdate()
         ListView1.Items.Clear()
 
@@ -147,11 +146,13 @@ Public Class ctrRisultati_Interventi
         ' Leaves room for the scrollbar plus 24 px. For example, a width of 429 with a 17 px
         ' scrollbar gives 388.
         ListView1.Columns(0).Width = ListView1.Width - SystemInformation.VerticalScrollBarWidth - 24
+        ListView1.EndUpdate()
     End Sub
 
     Private Sub RicalcolaLayout()
         Dim numElementi As Integer = ListView1.Items.Count
         If numElementi > 20 Then numElementi = 20
+        ListView1.BeginUpdate()
         ' At most 20 rows are counted, so the height stays between 300 and 400. For example, 5
         ' items give 300 and 25 items give 400.
         ListView1.Height = Math.Max(300, numElementi * 20)
