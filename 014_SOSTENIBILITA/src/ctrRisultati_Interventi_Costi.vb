@@ -58,12 +58,12 @@ Public Class ctrRisultati_Interventi_Costi
                 Dim riga As New cl_tabella_Riga_Costo
                 If intervento.cappotto Or intervento.pareteVentilata Then
                     ' cappotto
-                    TabellaH.Add(riga)
+                    If intervento.cappotto Then TabellaH.Add(riga)
                     ' The dictionary prefix chosen above is replaced by the item's own
                     ' description. The next dictionary sets its prefix again.
                     Prefisso = intervento.Descrizione
                     If intervento.cappotto Then riga.intervento = Prefisso & String.Format(": cappotto di {0}", intervento.isolamento)
-                    riga.costo = intervento.Costo
+                    If intervento.cappotto Then riga.costo = intervento.Costo
 
                     ' parete ventilata
                     If intervento.pareteVentilata Then
@@ -74,20 +74,21 @@ Public Class ctrRisultati_Interventi_Costi
                         riga.costo = intervento.Dimensione * IIf(frmMain.ilProgetto.Costo_VentilataAuto, 150.0, frmMain.ilProgetto.Costo_Ventilata)
                         TabellaH.Add(riga)
                     End If
+                End If
 
-                    ' tetto verde
-                    If intervento.tettoVerde Then
-                        riga = New cl_tabella_Riga_Costo
-                        riga.intervento = "Tetto verde"
-                        riga.costo = intervento.Dimensione * IIf(frmMain.ilProgetto.Costo_TettoVerdeAuto, 150.0, frmMain.ilProgetto.Costo_TettoVerde)
-                        TabellaH.Add(riga)
-                    End If
+                ' tetto verde
+                If intervento.tettoVerde Then
+                    riga = New cl_tabella_Riga_Costo
+                    riga.intervento = "Tetto verde"
+                    riga.costo = intervento.Dimensione * IIf(frmMain.ilProgetto.Costo_TettoVerdeAuto, 150.0, frmMain.ilProgetto.Costo_TettoVerde)
+                    TabellaH.Add(riga)
                 End If
 
                 ' Shading is read only from the first dictionary.
                 If numDizio = 1 Then
                     ' schermatura
                     If intervento.schermatura Then
+                        riga = New cl_tabella_Riga_Costo
                         TabellaH.Add(riga)
                         riga.intervento = intervento.Descrizione & ": " & intervento.schermatura_tipo
                         riga.costo = intervento.Costo
