@@ -86,6 +86,7 @@ Public Class ctrRisultati_PareteVentilata
         Dim bm As Bitmap = New Bitmap(Me.Width, aream.Height)
         Me.DrawToBitmap(bm, aream)
         bm.Save(fileChart, System.Drawing.Imaging.ImageFormat.Png)
+        bm.Dispose()
 
         lblPerc.BringToFront()
 

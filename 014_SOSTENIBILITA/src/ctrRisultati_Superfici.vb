@@ -49,6 +49,7 @@ Public Class ctrRisultati_Superfici
         Dim bm As New Bitmap(Me.Width, Me.Height)
         Me.DrawToBitmap(bm, New Rectangle(0, 0, Me.Width, Me.Height))
         bm.Save(fileChart, System.Drawing.Imaging.ImageFormat.Png)
+        bm.Dispose()
     End Sub
 
     Private Sub CtrRisultati_Header1_Toggle(ByVal sender As Object, ByVal e As System.EventArgs) Handles CtrRisultati_Header1.Toggle
