@@ -161,6 +161,7 @@ Public Class ctrRisultati_SolareFv
 
 
         myImage.Save(percorso, System.Drawing.Imaging.ImageFormat.Png)
+        myImage.Dispose()
 
 
         lblPerc.BringToFront()
