@@ -151,6 +151,7 @@ Public Class ctrRisultati_SolareTh
         Dim bmp = New Bitmap(Width, rectangleSource.Height)
         DrawToBitmap(bmp, rectangleSource)
         bmp.Save(NomeFile, ImageFormat.Png)
+        bmp.Dispose()
 
         lblPerc.BringToFront()
     End Sub
