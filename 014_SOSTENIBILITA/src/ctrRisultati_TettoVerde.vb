@@ -99,6 +99,7 @@ Public Class ctrRisultati_TettoVerde
         Me.DrawToBitmap(bitmap, rectangle)
 
         bitmap.Save(fn, Imaging.ImageFormat.Png)
+        bitmap.Dispose()
 
         ' Must run after the save so the percentage shows over the chart again.
         lblPerc.BringToFront()
