@@ -3,6 +3,7 @@ Public Class ctrTabella_Colonnina
     Public Modificato As Boolean
     Public TabellaH As cl_tabellaColonnina
     Private pEsci As Boolean
+    Private ReadOnly pFontTotale As New Font("segoe ui", 8, FontStyle.Italic)
 #Region "Init"
     Public Sub New()
         InitializeComponent()
@@ -68,7 +69,7 @@ Public Class ctrTabella_Colonnina
             dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Next
         ' Row 12 is the total row added after the months.
-        DataGridViewX1.Rows(12).DefaultCellStyle.Font = New Font("segoe ui", 8, FontStyle.Italic)
+        DataGridViewX1.Rows(12).DefaultCellStyle.Font = pFontTotale
 
         ' The column indices assume the bound order mese, Q, T, E.
         DataGridViewX1.Columns(1).HeaderText = "Potenza"

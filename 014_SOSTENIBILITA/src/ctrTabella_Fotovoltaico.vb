@@ -10,6 +10,8 @@ Public Class ctrTabella_Fotovoltaico
 
     Private pEsci As Boolean
 
+    Private ReadOnly pFontTotale As New Font("segoe ui", 8, FontStyle.Italic)
+
     Public Sub New()
 
         InitializeComponent()
@@ -122,7 +124,7 @@ Public Class ctrTabella_Fotovoltaico
 
             Me.DataGridViewX1.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
-            Me.DataGridViewX1.Rows(12).DefaultCellStyle.Font = New Font("segoe ui", 8, FontStyle.Italic)
+            Me.DataGridViewX1.Rows(12).DefaultCellStyle.Font = pFontTotale
 
             Me.DataGridViewX1.Visible = True
 

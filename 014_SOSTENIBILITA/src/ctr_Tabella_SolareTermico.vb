@@ -10,6 +10,8 @@ Public Class ctrTabella_SolareTermico
 
   Private pEsci As Boolean
 
+  Private ReadOnly pFontTotale As New Font("segoe ui", 8, FontStyle.Italic)
+
   Sub New()
 
     ' Chiamata richiesta da Progettazione Windows Form.
@@ -108,7 +110,7 @@ Public Class ctrTabella_SolareTermico
     'allinea la colonna dei mesi a sinistra
     DataGridViewX1.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
-    DataGridViewX1.Rows(12).DefaultCellStyle.Font = New Font("segoe ui", 8, FontStyle.Italic)
+    DataGridViewX1.Rows(12).DefaultCellStyle.Font = pFontTotale
 
     lblArea.Text = String.Format("Area del campo solare: {0} m²", _solare.SuperficieDisponibile.ToString("N1"))
     lblAccumulo.Text = String.Format("Volume accumulo: {0} l", _solare.VolAccumulo.ToString("N0"))
