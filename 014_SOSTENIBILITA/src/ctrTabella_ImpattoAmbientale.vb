@@ -54,7 +54,7 @@ Public Class ctrTabella_ImpattoAmbientale
     Public Sub New_Load()
 
         ' A failing statement is skipped and the rest still runs, so a total can stay partial and
-        ' the grid still fills.
+        ' the grid still fills; the error is then shown at the end.
         On Error Resume Next
 
 
@@ -242,6 +242,10 @@ Public Class ctrTabella_ImpattoAmbientale
         initForm()
 
         Me.Modificato = False
+
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description)
+        End If
 
 
     End Sub
