@@ -109,9 +109,10 @@ Public Class ctrUtilizzatore_Colonnina
         txtNome.Text = Oggetto.Codice
 
         Dim s() As String
-        ' Because of On Error Resume Next, a short or empty string leaves the remaining fields as
-        ' they were.
+        ' Because of On Error Resume Next, a short string leaves the remaining fields as they
+        ' were; an empty one shows the defaults.
         s = pOggetto.Proprietà.Dizionario.Split(";")
+        If String.IsNullOrEmpty(pOggetto.Proprietà.Dizionario) Then s = "-1;-1;0;0;0;0".Split(";"c)
 
         cmbTipoRicarica.SelectedIndex = s(0)
         cmbStato.SelectedIndex = s(1)

@@ -106,6 +106,7 @@ Public Class ctrUtilizzatore_Illuminazione
         ' Fields are read by position and must match the order written in Registra; a shorter
         ' string raises an error that is skipped, leaving the remaining controls unchanged.
         Dim tmpVal = pOggetto.Proprietà.Dizionario.Split(";"c)
+        If String.IsNullOrEmpty(pOggetto.Proprietà.Dizionario) Then tmpVal = "-1;-1;0;0;1;0;0".Split(";"c)
 
         cmbTipologia.SelectedIndex = tmpVal(0)
         cmbStato.SelectedIndex = tmpVal(1)
