@@ -202,7 +202,6 @@ Partial Public Class frmMain
                         Else
                             inter.CostoSpecifico = ilProgetto.Costo_Schermatura
                         End If
-                        inter.CostoSpecifico = 79 + 23 + 42 + 75 + 57
                         inter.Costo = inter.Dimensione * inter.CostoSpecifico
                         If statoDiFatto Then
                             ' Grouped by window type only, or by type and shading index.
@@ -385,7 +384,7 @@ Partial Public Class frmMain
                             disizo_soffitti.Add(key, inter)
                         Else
                             disizo_soffitti(key).Numero += 1
-                            disizo_soffitti(key).Dimensione += 0
+                            disizo_soffitti(key).Dimensione += sup
                             disizo_soffitti(key).Costo += inter.Costo
                         End If
                         If Calcola_getTettoGiardino(str, CappottoDescri) Then
