@@ -237,7 +237,7 @@ Partial Public Class frmMain
         uno = 0
         If unastru.Proprietà.Dizionario <> "" Then
             Dim campo = unastru.Proprietà.Dizionario.Split(";"c)
-            If campo.Length > 3 Then
+            If campo.Length > 4 Then
                 If campo(4) = "1" Then
                     Select Case campo(2)
                         Case "0"
@@ -270,7 +270,7 @@ Partial Public Class frmMain
         campi = ""
         If unastru.Proprietà.Dizionario <> "" Then
             Dim campo = unastru.Proprietà.Dizionario.Split(";"c)
-            If campo.Length > 3 Then
+            If campo.Length > 4 Then
                 ok = (CInt(campo(0)) > 0)
                 ' Choose is 1-based, hence the +1; e.g. code 4 gives "Polistirene espanso". A
                 ' code outside the list makes Choose return Nothing, which leaves an empty
@@ -306,7 +306,7 @@ Partial Public Class frmMain
         riduzioneApporti = 0
         If unastru.Proprietà.Dizionario <> "" Then
             Dim campo = unastru.Proprietà.Dizionario.Split(";"c)
-            If campo.Length > 3 Then
+            If campo.Length > 8 Then
                 ' Field 5 equal to 1 marks a ventilated wall. An option string with too few
                 ' fields leaves ok True, while an empty one sets it False.
                 ok = (CInt(campo(5)) = 1)
@@ -340,7 +340,7 @@ Partial Public Class frmMain
         campi = ""
         If unastru.Proprietà.Dizionario <> "" Then
             Dim campo = unastru.Proprietà.Dizionario.Split(";"c)
-            If campo.Length > 3 Then
+            If campo.Length > 7 Then
                 ok = (CInt(campo(5)) > 0)
                 ' The labels come in the order field 7, field 6, and the raw codes follow in
                 ' the same order.
