@@ -254,7 +254,7 @@ Partial Public Class frmMain
         Dim nuoveSTRUTTURE As New Dictionary(Of String, String)
         For Each deltaId In dizioStrutture
             ' The plan stores thickness scaled down by 100 from the archive (0.30 becomes 30). The
-            ' comparison uses this unrounded value, while a new entry below stores it rounded.
+            ' comparison accepts this value or its rounded form, since a new entry below stores it rounded.
             sp = 100.0 * CSng(deltaId.Value.Split("|"c)(2))
             nome = deltaId.Value.Split("|"c)(1)
             st = deltaId.Value.Split("|"c)(3)
@@ -262,7 +262,7 @@ Partial Public Class frmMain
             Dim trovata As Boolean = False
             For Each id In datiStrutturaID
                 If id.Value.Nome = nome Then
-                    If Math.Abs(sp - datiStrutturaID(id.Key).Spessore) < 0.01 Then
+                    If Math.Abs(sp - datiStrutturaID(id.Key).Spessore) < 0.01 OrElse Math.Abs(CInt(sp) - datiStrutturaID(id.Key).Spessore) < 0.01 Then
                         If nuoveSTRUTTURE.ContainsKey(deltaId.Key) = False Then
                             nuoveSTRUTTURE.Add(deltaId.Key, CStr(datiStrutturaID(id.Key).id) & "|" & nome)
                         End If
@@ -387,10 +387,9 @@ Partial Public Class frmMain
             Dim trovata As Boolean = False
             For Each id In datiStrutturaID
                 If id.Value.Nome = nome Then
-                    ' A window matches an archive entry when the names are equal and either the
-                    ' width or the height agrees within 0.01. Both need not agree, so a same-named
-                    ' entry of another size can still be linked.
-                    If Math.Abs(l - datiStrutturaID(id.Key).L) < 0.01 OrElse Math.Abs(h - datiStrutturaID(id.Key).H) < 0.01 Then
+                    ' A window matches an archive entry when the names are equal and both the
+                    ' width and the height agree within 0.01.
+                    If Math.Abs(l - datiStrutturaID(id.Key).L) < 0.01 AndAlso Math.Abs(h - datiStrutturaID(id.Key).H) < 0.01 Then
                         If nuoveSTRUTTURE.ContainsKey(deltaId.Key) = False Then
                             nuoveSTRUTTURE.Add(deltaId.Key, datiStrutturaID(id.Key).id.ToString + "|" + datiStrutturaID(id.Key).Nome)
                         End If
