@@ -23,9 +23,9 @@ Partial Public Class frmMain
 #Region "Gestione IO"
 
     ''' <summary>
-    ''' Returns False when the module is not enabled, in demo mode, or when the save dialog is
-    ''' cancelled. Because of On Error Resume Next, a failing write does not stop the steps that
-    ''' follow.
+    ''' Returns False when the module is not enabled, in demo mode, when the save dialog is
+    ''' cancelled or when the project file cannot be packed. Because of On Error Resume Next, a
+    ''' failing write does not stop the steps that follow.
     ''' </summary>
     Private Function IO_Salva(Optional ChiediNome As Boolean = False, Optional PerEsportazione As Boolean = False) As Boolean
         '------------------------------------------------------------------------
@@ -116,7 +116,7 @@ Partial Public Class frmMain
         ' Compression runs after the three XML files and the archive copies are in the temp
         ' folder, and before the thumbnail is made. A thumbnail bitmap left in the temp folder
         ' would be packed into the next save, which is why it is deleted after use.
-        IO_ComprimiProgettoCorrente()
+        If Not IO_ComprimiProgettoCorrente() Then Exit Function
 
         Dim FileThumb As String = Path.Combine(Folder_Thumb(), Path.GetFileName(nomeFileSostenibilita) & ".jpg")
 
@@ -215,8 +215,14 @@ Partial Public Class frmMain
             nomeFileSostenibilita = f
 
             ' The archive must be unpacked into folderTemp before the three XML files below can be
-            ' read.
+            ' read; an archive that unpacks no project file is not opened.
+            File.Delete(ClGlobal.File_Progetto)
             IO_DecomprimiProgettoCorrente()
+            If Not File.Exists(ClGlobal.File_Progetto) Then
+                MsgBox(String.Format("Non riesco ad aprire il progetto {0}", f), vbInformation + vbOKOnly, "TERMOLOG")
+                IO_Nuovo(True)
+                Return False
+            End If
 
             prog = New clProgetto(ClGlobal.folderTemp, False)
 
