@@ -96,7 +96,7 @@ Partial Public Class frmMain
 
             myColonnina.GUID = myStrutture(myCont).GUID
             myColonnina.Nome = myStrutture(myCont).Codice & " " & myStrutture(myCont).Nome
-            If myColonnina.Nome = "" Then myColonnina.Nome = myColonnina.DescrizioneVeloce
+            If Trim(myColonnina.Nome) = "" Then myColonnina.Nome = myColonnina.DescrizioneVeloce
             myColonnina.Tipo = Val(mydati(0))
             myColonnina.Stato = Val(mydati(1))
             myColonnina.Capacita = Val(mydati(2))
@@ -134,7 +134,7 @@ Partial Public Class frmMain
 
             myIlluminazione.GUID = myStrutture(myCont).GUID
             myIlluminazione.Nome = myStrutture(myCont).Codice & " " & myStrutture(myCont).Nome
-            If myIlluminazione.Nome = "" Then myIlluminazione.Nome = myIlluminazione.DescrizioneVeloce
+            If Trim(myIlluminazione.Nome) = "" Then myIlluminazione.Nome = myIlluminazione.DescrizioneVeloce
             myIlluminazione.Stato = Val(mydati(1))
             myIlluminazione.Potenza = Val(mydati(2))
             myIlluminazione.foto = Val(mydati(3)) = 1
@@ -173,7 +173,7 @@ Partial Public Class frmMain
 
             myTherma.GUID = myStrutture(myCont).GUID
             myTherma.Nome = myStrutture(myCont).Codice & " " & myStrutture(myCont).Nome
-            If myTherma.Nome = "" Then myTherma.Nome = myTherma.DescrizioneVeloce
+            If Trim(myTherma.Nome) = "" Then myTherma.Nome = myTherma.DescrizioneVeloce
             myTherma.Tipo = Val(mydati(0))
             myTherma.Stato = Val(mydati(1))
             ' Note the field order here: Servizi is field 2 and Accumulo is field 3.
@@ -223,7 +223,7 @@ Partial Public Class frmMain
 
             myFotovoltaico.GUID = myStrutture(myCont).GUID
             myFotovoltaico.Nome = myStrutture(myCont).Codice & " " & myStrutture(myCont).Nome
-            If myFotovoltaico.Nome = "" Then myFotovoltaico.Nome = myFotovoltaico.DescrizioneVeloce
+            If Trim(myFotovoltaico.Nome) = "" Then myFotovoltaico.Nome = myFotovoltaico.DescrizioneVeloce
             myFotovoltaico.Tipo = Val(mydati(0))
             myFotovoltaico.Stato = Val(mydati(1))
             myFotovoltaico.Connessione = Val(mydati(2))
@@ -328,6 +328,7 @@ Partial Public Class frmMain
         Dim myForm As New frmUtente
 
         myForm.ShowDialog()
+        myForm.Dispose()
         ' The user dialog can change the logo, so the logo is reloaded and the drawing redrawn
         ' after it closes.
         IO_AggiornaLogo()
@@ -440,9 +441,9 @@ Partial Public Class frmMain
 
     Private Sub btnDisegna_Sfondo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisegna_Sfondo_DXF.Click, btnDisegna_Sfondo_IFC.Click, btnDisegna_Sfondo_Immagine.Click
         On Error Resume Next
-        ' Imports happen outside the 3D view. Calling the 3D toggle handler switches back before
+        ' Imports happen outside the 3D view. Calling the 2D button's handler switches back before
         ' importing.
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)     'esce dalla 3D...
         Select Case True
             Case sender Is btnDisegna_Sfondo_DXF                'DXF
                 Ig1.DXF_Importa("", 1, False, "")
@@ -555,14 +556,14 @@ Partial Public Class frmMain
 #Region "Trova posizone/immagini in aggetto"
 
     Private Sub btnDisegna_Immagine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisegna_Immagine.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)     'esce dalla 3D...
         Ig1.Modo_Cambia(IG.E_MODO.E_INSERT_IMMAGINE)
         IG_SpegniToolbar()
 
     End Sub
 
     Private Sub btnDisegna_AggettoH_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDisegna_AggettoH.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)     'esce dalla 3D...
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)     'esce dalla 3D...
         Ig1.Modo_Cambia(IG.E_MODO.E_INSERT_AGGETTOH)
         IG_SpegniToolbar()
 
@@ -575,19 +576,21 @@ Partial Public Class frmMain
     Public Shared Function ChiediIFC(ByVal _folder As String, ByVal _titolo As String) As String
         Dim myDialog As New OpenFileDialog   ' Esegue la finestra dialogo   
 
-        myDialog.Title = _titolo
-        myDialog.InitialDirectory = Programma.Folder_Progetti()
-        myDialog.Filter = "Disegno BIM (*.IFC)|*.IFC"
-        myDialog.DefaultExt = ".IFC"									        ' Valori per Default
-        myDialog.CheckPathExists = True
-        myDialog.FileName = ""
-        ' With Multiselect on, FileName returns only the first selected file.
-        myDialog.Multiselect = True
-        If myDialog.ShowDialog Then
-            Return myDialog.FileName
-        Else
-            Return ""
-        End If
+        Using myDialog
+            myDialog.Title = _titolo
+            myDialog.InitialDirectory = Programma.Folder_Progetti()
+            myDialog.Filter = "Disegno BIM (*.IFC)|*.IFC"
+            myDialog.DefaultExt = ".IFC"									        ' Valori per Default
+            myDialog.CheckPathExists = True
+            myDialog.FileName = ""
+            ' With Multiselect on, FileName returns only the first selected file.
+            myDialog.Multiselect = True
+            If myDialog.ShowDialog Then
+                Return myDialog.FileName
+            Else
+                Return ""
+            End If
+        End Using
     End Function
 
 End Class

@@ -104,16 +104,17 @@ Partial Public Class IG
     End Function
 
     Public Shared Function ChiediIFC(_folder As String, _titolo As String) As String
-        Dim ofIFC As New OpenFileDialog
-        ofIFC.Title = _titolo
-        ofIFC.InitialDirectory = Strumenti.Programma.Folder_Progetti
-        ofIFC.Filter = "Disegno BIM (*.IFC)|*.IFC"
-        ofIFC.DefaultExt = ".IFC"
-        ofIFC.CheckPathExists = True
+        Using ofIFC As New OpenFileDialog
+            ofIFC.Title = _titolo
+            ofIFC.InitialDirectory = Strumenti.Programma.Folder_Progetti
+            ofIFC.Filter = "Disegno BIM (*.IFC)|*.IFC"
+            ofIFC.DefaultExt = ".IFC"
+            ofIFC.CheckPathExists = True
 
-        If ofIFC.ShowDialog Then
-            Return ofIFC.FileName
-        End If
+            If ofIFC.ShowDialog Then
+                Return ofIFC.FileName
+            End If
+        End Using
         Return ""
     End Function
 
