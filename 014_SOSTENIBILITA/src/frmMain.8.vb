@@ -29,17 +29,17 @@ Partial Public Class frmMain
 #Region "Disegno"
     ' Disegno
     Private Sub btnDisegna_Aggettov_Click(sender As Object, e As EventArgs) Handles btnDisegna_AggettoV.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_AGGETTOV)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Ostacolo_Click(sender As Object, e As EventArgs) Handles btnDisegna_Ostacolo.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_OSTACOLO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Centrale_Click(sender As Object, e As EventArgs) Handles btnDisegna_Centrale_Gas.Click, btnDisegna_Centrale_Biomassa.Click, btnDisegna_Centrale_PDC.Click, btnDisegna_Centrale_PDC_ACS.Click, btnDisegna_Centrale_Boiler.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         ' The button that started generator placement is remembered, and preset_Nome is assigned
         ' before the mode switch. A sender matching no case leaves the name empty.
         plastPulsante = sender
@@ -57,32 +57,32 @@ Partial Public Class frmMain
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_ILLUMINAZIONE_Click(sender As Object, e As EventArgs) Handles btnDisegna_Illuminazione.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_ILLUMINAZIONE)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Colonnina_Click(sender As Object, e As EventArgs) Handles btnDisegna_Colonnina.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_COLONNINA)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_SolareTermico_Click(sender As Object, e As EventArgs) Handles btnDisegna_SolareTermico.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_PANNELLO_TERMICO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_PHV_Click(sender As Object, e As EventArgs) Handles btnDisegna_PHV.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_PANNELLO_FOTOVOLTAICO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Albero_Click(sender As Object, e As EventArgs) Handles btnDisegna_Albero.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_ALBERO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Commento_Click(sender As Object, e As EventArgs) Handles btnDisegna_Commento.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_CALLOUT)
         IG_SpegniToolbar()
     End Sub
@@ -198,39 +198,39 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnDisegna_Locale_Click(sender As Object, e As EventArgs) Handles btnDisegna_Locale.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_LOCALE)
         IG_SpegniToolbar()
 
     End Sub
     Private Sub btnDisegna_Parete_Click(sender As Object, e As EventArgs) Handles btnDisegna_Parete.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_MURO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Finestra_Click(sender As Object, e As EventArgs) Handles btnDisegna_Finestra.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_FINESTRA)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Pavimento_Click(sender As Object, e As EventArgs) Handles btnDisegna_Pavimento.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_PAVIMENTIO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_Soffitto_Click(sender As Object, e As EventArgs) Handles btnDisegna_Soffitto.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_SOFFITTO)
         IG_SpegniToolbar()
     End Sub
     Private Sub btnDisegna_TettoVerde_Click(sender As Object, e As EventArgs) Handles btnDisegna_TettoVerde.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_TETTOVERDE)
         IG_SpegniToolbar()
 
     End Sub
     Private Sub btnDisegna_Copertura_Click(sender As Object, e As EventArgs) Handles btnDisegna_Copertura.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         ' This global option is set before entering roof mode and keeps its value after the mode
         ' changes.
         Programma.opzioniGenerali.IG.FinestraProprieta = 1
@@ -239,7 +239,7 @@ Partial Public Class frmMain
 
     End Sub
     Private Sub btnDisegna_CampoGeotermico_Click(sender As Object, e As EventArgs) Handles btnDisegna_CampoGeotermico.Click
-        If btnDisegna_3D.Checked Then btnDisegna_3D_Click(btnDisegna_3D, New System.EventArgs)
+        If btnDisegna_3D.Checked Then btnDisegna_2D_Click(btnDisegna_2D, New System.EventArgs)
         Ig1.Modo_Cambia(TERMOLOG.IG.IG.E_MODO.E_INSERT_CAMPO_GEOTERMICO)
         IG_SpegniToolbar()
 
