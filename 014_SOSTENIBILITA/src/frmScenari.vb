@@ -103,6 +103,7 @@ Public Class frmScenari
             If Not IO.Directory.Exists(nfld) Then Continue For
             nt = String.Format("Scenario {0}", i.ToString)
             t = IO.Path.Combine(nfld, "commento.txt")
+            txt = ""
             txt = IO.File.ReadAllText(t)
             If txt = "" Then txt = ""
             n = New Node(nt)
@@ -153,8 +154,11 @@ Public Class frmScenari
         '
         '   Non ci sono risultati - elimino tutte le immagini
         '
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
+        If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
         PictureBox2.Image = Nothing
+        If PictureBox3.Image IsNot Nothing Then PictureBox3.Image.Dispose()
         PictureBox3.Image = Nothing
         PictureBox1.Visible = False
         PictureBox2.Visible = False
@@ -320,10 +324,27 @@ Public Class frmScenari
         '
         '   Sposto 
         '
+        Err.Clear()
         IO.Directory.Move(p, fn)
-        IO.Directory.Move(f, fm)
-        IO.Directory.Move(fm, p)
-        IO.Directory.Move(fn, f)
+        If Err.Number = 0 Then
+            IO.Directory.Move(f, fm)
+            If Err.Number <> 0 Then
+                IO.Directory.Move(fn, p)
+            Else
+                IO.Directory.Move(fm, p)
+                If Err.Number <> 0 Then
+                    IO.Directory.Move(fm, f)
+                    IO.Directory.Move(fn, p)
+                Else
+                    IO.Directory.Move(fn, f)
+                    If Err.Number <> 0 Then
+                        IO.Directory.Move(p, f)
+                        IO.Directory.Move(fn, p)
+                    End If
+                End If
+            End If
+        End If
+        Err.Clear()
 
         '
         '   Ricarico
@@ -332,6 +353,10 @@ Public Class frmScenari
         Aggiorna()
 
     End Sub
+
+    Private Function numeroScenario(fld As String) As Integer
+        Return CInt(IO.Path.GetFileName(fld).Substring("scenario_".Length))
+    End Function
 
     Private Sub AdvTree1_AfterCheck(sender As Object, e As DevComponents.AdvTree.AdvTreeCellEventArgs) Handles AdvTree1.AfterCheck
         Aggiorna()
@@ -377,14 +402,11 @@ Public Class frmScenari
                 '
                 Dim fld As String = getCurrentFolder()
                 If fld <> "" AndAlso IO.Directory.Exists(fld) Then
-                    ' The folder number is taken as the node position plus one, e.g. third node
-                    ' gives scenario_3. This holds only while the folders are numbered 1 to n with
-                    ' no gaps.
-                    Dim newFldIndex = AdvTree1.SelectedNode.Index + 1
-                    ' Moving down targets number plus one, so the target is never above 10. E.g.
-                    ' scenario_3 swaps with scenario_4.
-                    If newFldIndex < 10 Then        '   numero massimo scenari - setto 10 per prova
-                        newFldIndex += 1
+                    ' The folder number is read from the next node's folder name, so gaps in the
+                    ' numbering are skipped.
+                    Dim pos As Integer = AdvTree1.SelectedNode.Index
+                    If pos < AdvTree1.Nodes.Count - 1 Then
+                        Dim newFldIndex = numeroScenario(AdvTree1.Nodes(pos + 1).Tag.ToString)
                         SpostaCartelle(fld, newFldIndex)
                     End If
                 End If
@@ -395,10 +417,10 @@ Public Class frmScenari
                 '
                 Dim fld As String = getCurrentFolder()
                 If fld <> "" AndAlso IO.Directory.Exists(fld) Then
-                    Dim newFldIndex = AdvTree1.SelectedNode.Index + 1
-                    ' Scenario 1 has no predecessor, so moving up starts from 2.
-                    If newFldIndex > 1 Then                         '   il numero più basso è 1
-                        newFldIndex -= 1
+                    Dim pos As Integer = AdvTree1.SelectedNode.Index
+                    ' The first node has no predecessor, so it cannot move up.
+                    If pos > 0 Then
+                        Dim newFldIndex = numeroScenario(AdvTree1.Nodes(pos - 1).Tag.ToString)
                         SpostaCartelle(fld, newFldIndex)
                     End If
                 End If
