@@ -126,6 +126,7 @@ Partial Public Class cl_creaIFC
                     sIp = "MEDIA"
             End Select
             ep.AddProperty(New IfcPropertySingleValue(building.Database, "PrestazioneFabbricatoInvernale", New IfcText(sIp)))
+            sIp = ""
 
             Select Case outTAILORED.Certificazione_Legge90.Indicatore_Fabbricato_Estate
 
