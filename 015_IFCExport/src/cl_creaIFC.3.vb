@@ -137,9 +137,9 @@ Partial Public Class cl_creaIFC
                 Dim dir1 = New IfcDirection(host.Database, dir.X, dir.Y, dir.Z)
                 Dim yy As New IfcAxis2Placement3D(PNTS2, dir0, dir1)
                 Dim zz As New IfcPlane(yy)
-                Dim Pbhs As IfcPolygonalBoundedHalfSpace = New IfcHalfSpaceSolid(zz, False)
+                Dim Pbhs As IfcPolygonalBoundedHalfSpace = New IfcPolygonalBoundedHalfSpace(zz, False, rifcsr, PolyLineBoundary)
                 Pbhs.PolygonalBoundary = PolyLineBoundary
-                myCB = New IfcBooleanResult(IfcBooleanOperator.DIFFERENCE, shapeRepresentation, Pbhs)
+                myCB = New IfcBooleanClippingResult(myExtrusion, Pbhs)
                 ' The first cut subtracts from the raw extrusion. Each later cut subtracts from
                 ' the previous result, which is stored at index i - 3.
                 If i = 2 Then
@@ -231,17 +231,17 @@ Partial Public Class cl_creaIFC
                 'aggiunte le proprietà
                 Dim plist As New List(Of IfcPropertySingleValue)
                 plist.Add(New IfcPropertySingleValue(db, "ThermalConductivity", New IfcThermalConductivityMeasure(strato.LambdaM)))
-                plist.Add(New IfcPropertySingleValue(db, "SpecificHeatCapacity", New IfcThermalConductivityMeasure(strato.Capacita)))
+                plist.Add(New IfcPropertySingleValue(db, "SpecificHeatCapacity", New IfcSpecificHeatCapacityMeasure(strato.Capacita)))
                 Dim emp As New IfcExtendedMaterialProperties("ThermalProperties", plist, mat)
                 plist = New List(Of IfcPropertySingleValue)
                 plist.Add(New IfcPropertySingleValue(db, "MassDensity", New IfcMassDensityMeasure(strato.Ro)))
-                plist.Add(New IfcPropertySingleValue(db, "UpperVaporResistanceFactor", New IfcMassDensityMeasure(strato.MuU)))
-                plist.Add(New IfcPropertySingleValue(db, "LowerVaporResistanceFactor", New IfcMassDensityMeasure(strato.MuA)))
-                plist.Add(New IfcPropertySingleValue(db, "VaporPermeability", New IfcMassDensityMeasure(strato.DeltaA)))
-                plist.Add(New IfcPropertySingleValue(db, "YoungModulus", New IfcMassDensityMeasure(0)))
-                plist.Add(New IfcPropertySingleValue(db, "ShearModulus", New IfcMassDensityMeasure(0)))
-                plist.Add(New IfcPropertySingleValue(db, "PoissonRatio", New IfcMassDensityMeasure(0.3)))
-                plist.Add(New IfcPropertySingleValue(db, "ThermalExpansionCoefficient", New IfcMassDensityMeasure(0)))
+                plist.Add(New IfcPropertySingleValue(db, "UpperVaporResistanceFactor", New IfcPositiveRatioMeasure(strato.MuU)))
+                plist.Add(New IfcPropertySingleValue(db, "LowerVaporResistanceFactor", New IfcPositiveRatioMeasure(strato.MuA)))
+                plist.Add(New IfcPropertySingleValue(db, "VaporPermeability", New IfcVaporPermeabilityMeasure(strato.DeltaA)))
+                plist.Add(New IfcPropertySingleValue(db, "YoungModulus", New IfcModulusOfElasticityMeasure(0)))
+                plist.Add(New IfcPropertySingleValue(db, "ShearModulus", New IfcModulusOfElasticityMeasure(0)))
+                plist.Add(New IfcPropertySingleValue(db, "PoissonRatio", New IfcPositiveRatioMeasure(0.3)))
+                plist.Add(New IfcPropertySingleValue(db, "ThermalExpansionCoefficient", New IfcThermalExpansionCoefficientMeasure(0)))
                 emp = New IfcExtendedMaterialProperties("GeneralMaterialProperties", plist, mat)
                 myLayer.LayerThickness = strato.Spessore
                 myLayer.Material = mat
