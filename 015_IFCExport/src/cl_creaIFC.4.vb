@@ -173,8 +173,6 @@ Partial Public Class cl_creaIFC
         ' e il piazzamento dell'apertura (nessuno)
         ' creo il punto che verra' il centro del foro ovvero il centro della finestra (di cui
         Dim g3Point3d As New IfcCartesianPoint( muro.database, asc, ord, alz)
-        ' e creo un Axis2Placement3D per lei , con origine nel punto trovato
-        Dim PositionPlace3D As New IfcAxis2Placement3D(g3Point3d)
         Dim direzione As IfcDirection
         ' creo l'asse y (normale al muro)
         If TypeOf muro Is IfcSlab Then
@@ -189,8 +187,9 @@ Partial Public Class cl_creaIFC
         Else
             direzionez = New IfcDirection( muro.database, 1, 0, 0)
         End If
-        ' Only the origin was given to this placement, so the opening keeps the host's axis
-        ' orientation.
+        ' e creo un Axis2Placement3D per lei , con origine nel punto trovato
+        ' The placement takes the axes computed above, as in the rectangular overload.
+        Dim PositionPlace3D As New IfcAxis2Placement3D(g3Point3d, direzione, direzionez)
         Dim PlacePrisma As New IfcLocalPlacement(PositionPlace3D)
         PlacePrisma.PlacementRelTo = muro.ObjectPlacement ' direi che e' legato...
 
