@@ -181,9 +181,9 @@ Partial Public Class cl_creaIFC
                                 lmatOpaca = New Materiale
                                 lmatOpaca.Nome = LisSottoPrec.Nome
                                 lmatOpaca.Spessore = Contorno.Spessore * 1000
-                                ' Spessore here is already in millimetres, so Lambda is U per
-                                ' millimetre. For example, U 0.5 with 300 mm gives about 0.00167.
-                                lmatOpaca.Lambda = LisSottoPrec.U / lmatOpaca.Spessore
+                                ' Spessore here is already in millimetres, so Lambda is U times
+                                ' Spessore / 1000. For example, U 0.5 with 300 mm gives 0.15.
+                                lmatOpaca.Lambda = LisSottoPrec.U * lmatOpaca.Spessore / 1000
                                 lmatOpaca.LambdaM = lmatOpaca.Lambda
                                 lmatOpaca.M = 0
                                 lmatOpaca.Capacita = LisSottoPrec.Capacita
@@ -304,16 +304,20 @@ Partial Public Class cl_creaIFC
 
                             ' The key "2|" plus idDb selects the entry used for windows, and "5|"
                             ' plus idDb the entry used for doors. When a key is absent, the
-                            ' variable keeps the entry from an earlier opening.
+                            ' variable is reset to Nothing.
                             cod1 = cod1info & "|" & GliStrutCopia(contan).idDb.ToString
                             cod2 = cod2 & "|" & GliStrutCopia(contan).idDb.ToString
 
                             If clGlobal.prog.IstanzaProprieta.DizionarioStrutture.ContainsKey(cod1) Then
                                 infiss = clGlobal.prog.IstanzaProprieta.DizionarioStrutture(cod1)
+                            Else
+                                infiss = Nothing
                             End If
 
                             If clGlobal.prog.IstanzaProprieta.DizionarioStrutture.ContainsKey(cod2) Then
                                 operazioneCh = clGlobal.prog.IstanzaProprieta.DizionarioStrutture(cod2)
+                            Else
+                                operazioneCh = Nothing
                             End If
 
                             Dim problem As IfcOpeningElement = Nothing
@@ -364,8 +368,10 @@ Partial Public Class cl_creaIFC
                                                 LisFin.primoGeometria.SpessSup * 1000 / 100, LisFin.primoGeometria.SpessInf * 1000 / 100, versoFinestra, infiss.U, fshadingcf, infiss.Nome, posz_local, vector_local)
                                 Else
 
-                                    ' In this branch versoFinestra is not recomputed, so it keeps
-                                    ' its last value.
+                                    ' versoFinestra is computed here from this wall as well.
+                                    Dim ver As WW.Math.Vector3D = WW.Math.Vector3D.CrossProduct(New WW.Math.Vector3D(Contorno.Versore_Dx, Contorno.Versore_Dy, 0), New WW.Math.Vector3D(0, 0, 1))
+                                    Dim versoest As Double = WW.Math.Vector3D.DotProduct(ver, New WW.Math.Vector3D(Contorno.VersoreEsterno.X, Contorno.VersoreEsterno.Y, 0))
+                                    versoFinestra = (versoest < 0)
                                     Dim win As IfcWindow = CreateWindow(level, problem, mur, GliStrutCopia(contan).Codice & " " & GliStrutCopia(contan).Nome, p2, tickn, hs1, GliStrutCopia(contan).Finestra_Allineamento_UserInput * 1000, CInt(LisFin.primoGeometria.NDivOrizz), CInt(LisFin.primoGeometria.NDivVert), spssdivisorie, spss * 1000, LisFin.primoGeometria.SpessDivVert * 1000 / 100, LisFin.primoGeometria.SpessDivOrizz * 1000 / 100, LisFin.primoGeometria.SpessLatSinistro * 1000 / 100, LisFin.primoGeometria.SpessLatDestro * 1000 / 100,
                                                 LisFin.primoGeometria.SpessSup * 1000 / 100, LisFin.primoGeometria.SpessInf * 1000 / 100, versoFinestra, infiss.poligonoesterno, infiss.poligoniinterni, 1000, infiss.U, fshadingcf, infiss.Nome)
 
@@ -407,7 +413,7 @@ Partial Public Class cl_creaIFC
                                 lmatOpaca = New Materiale
                                 lmatOpaca.Nome = LisSottoPrec.Nome
                                 lmatOpaca.Spessore = Contorno.Spessore * 1000
-                                lmatOpaca.Lambda = LisSottoPrec.U / lmatOpaca.Spessore
+                                lmatOpaca.Lambda = LisSottoPrec.U * lmatOpaca.Spessore / 1000
                                 lmatOpaca.LambdaM = lmatOpaca.Lambda
                                 lmatOpaca.M = 0
                                 lmatOpaca.Capacita = LisSottoPrec.Capacita
@@ -464,7 +470,7 @@ Partial Public Class cl_creaIFC
                                 lmatOpaca = New Materiale
                                 lmatOpaca.Nome = LisSottoPrec.Nome
                                 lmatOpaca.Spessore = Contorno.Spessore * 1000
-                                lmatOpaca.Lambda = LisSottoPrec.U / lmatOpaca.Spessore
+                                lmatOpaca.Lambda = LisSottoPrec.U * lmatOpaca.Spessore / 1000
                                 lmatOpaca.LambdaM = lmatOpaca.Lambda
                                 lmatOpaca.M = 0
                                 lmatOpaca.Capacita = LisSottoPrec.Capacita
