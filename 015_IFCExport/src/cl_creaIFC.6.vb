@@ -86,7 +86,7 @@ Partial Public Class cl_creaIFC
                 Return HImp
             Else
                 Dim HImp = livello.hNetta + (livello.hPav / hPav) + (livello.hSof / hSof)
-                staccatidi = livello.hPav * 0.5
+                staccatidi = livello.hPav / hPav
                 Return HImp
             End If
 
@@ -213,20 +213,20 @@ Partial Public Class cl_creaIFC
         ' A glazing fraction of 1 or more is not written.
         If glaz < 1 Then Pset.AddProperty(New IfcPropertySingleValue(muro.Database, "GlazingAreaFraction", glaz))
         If NuovoIFC = True Then
-            Dim ql0 = New IfcQuantityLength(muro.Database, "Altezza", altezza)
+            Dim ql0 = New IfcQuantityLength(muro.Database, "Altezza", altezza / 1000)
             Dim unita = New IfcSIUnit(muro.Database, IfcUnitEnum.LENGTHUNIT, IfcSIPrefix.NONE, IfcSIUnitName.METRE)
             ql0.Unit = unita
             ql0.Description = "Altezza"
-            ql0 = New IfcQuantityLength(muro.Database, "Lunghezza", lunghezza)
+            ql0 = New IfcQuantityLength(muro.Database, "Lunghezza", lunghezza / 1000)
             unita = New IfcSIUnit(muro.Database, IfcUnitEnum.LENGTHUNIT, IfcSIPrefix.NONE, IfcSIUnitName.METRE)
             ql0.Unit = unita
             ql0.Description = "Lunghezza"
-            ql0 = New IfcQuantityLength(muro.Database, "Perimetro", (lunghezza + altezza) * 2)
+            ql0 = New IfcQuantityLength(muro.Database, "Perimetro", (lunghezza + altezza) * 2 / 1000)
             unita = New IfcSIUnit(muro.Database, IfcUnitEnum.LENGTHUNIT, IfcSIPrefix.NONE, IfcSIUnitName.METRE)
             ql0.Unit = unita
             ql0.Description = "Perimetro"
             ' The area is divided by 1000*1000, so 1200 x 1500 gives 1.8 square metres. The length
-            ' quantities are not scaled.
+            ' quantities are divided by 1000.
             Dim qa0 = New IfcQuantityArea(muro.Database, "Area", lunghezza * altezza / (1000 * 1000))
             unita = New IfcSIUnit(muro.Database, IfcUnitEnum.AREAUNIT, IfcSIPrefix.NONE, IfcSIUnitName.SQUARE_METRE)
             qa0.Unit = unita
