@@ -215,7 +215,7 @@ Partial Public Class cl_creaIFC
             bollette = Nothing
             ' Each category is paired with its own bill set from the diagnosis, and the
             ' per-service bill averages are read from it below.
-            If mensillizzato Then
+            If mensillizzato AndAlso pDiagnosi IsNot Nothing Then
 
                 Select Case categ
                     Case clCombustibile.E_CATEGORIA.GAS_NATURALE
