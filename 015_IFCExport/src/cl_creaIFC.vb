@@ -33,6 +33,7 @@ Partial Public Class cl_creaIFC
             Me.model.WriteFile(nomefile)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
     End Sub
 
@@ -55,6 +56,7 @@ Partial Public Class cl_creaIFC
 
         Catch ex As Exception
             MsgBox(ex.Message)
+            Throw
         End Try
 
     End Sub
