@@ -164,7 +164,7 @@ Partial Public Class cl_creaIFC
         ifcCurtainPane.PredefinedType = IfcSlabTypeEnum.NOTDEFINED
 
         Dim layerSet = AddMaterialLayerSet(strato, ifcCurtainPane.Database)
-        Dim layerUsage As New IfcMaterialLayerSetUsage(layerSet, IfcLayerSetDirectionEnum.AXIS2, IfcDirectionSenseEnum.POSITIVE, 0)
+        Dim layerUsage As New IfcMaterialLayerSetUsage(layerSet, IfcLayerSetDirectionEnum.AXIS3, IfcDirectionSenseEnum.POSITIVE, 0)
 
         ifcCurtainPane.SetMaterial(layerUsage)
 
@@ -263,8 +263,8 @@ Partial Public Class cl_creaIFC
             Dim ymin As Double
             Dim ll As New List(Of IfcBooleanClippingResult)
             ' Each clipping result wraps the previous one, so the last item is the extrusion cut
-            ' by every roof plane. The first must wrap extr, and the list is never empty because
-            ' senzaCop guards this branch.
+            ' by every roof plane. The first must wrap extr. A roof polygon without a planar mesh
+            ' is skipped, and when none is left the plain extrusion stays.
             For k = 0 To ilLocale.ListaPoligoniCoperture.Count - 1
                 Dim minimoz As Double = Double.MaxValue
                 Dim profilo As New List(Of IfcCartesianPoint)
@@ -288,6 +288,7 @@ Partial Public Class cl_creaIFC
                     uv2max = New Vector3D(meshPiano.Vertices(meshPiano.Triangles(0).V1), meshPiano.Vertices(meshPiano.Triangles(0).V2))
                     uvmaxnew.Normalize()
                 End If
+                If uvmaxnew Is Nothing OrElse uv2max Is Nothing Then Continue For
                 Dim direzioneFalda = New IfcDirection(host.Database, uvmaxnew.X, uvmaxnew.Y, uvmaxnew.Z)
                 Dim direzione2 = New IfcDirection(host.Database, uv2max.X, uv2max.Y, uv2max.Z)
                 ' The plane passes through the first roof vertex, lowered by 0.001 * c (1 unit
@@ -299,15 +300,17 @@ Partial Public Class cl_creaIFC
                 ' survive.
                 Dim glr As New IfcHalfSpaceSolid(plan, False)
                 Dim bcr As IfcBooleanClippingResult
-                If k = 0 Then
+                If ll.Count = 0 Then
                     bcr = New IfcBooleanClippingResult(extr, glr)
                 Else
                     bcr = New IfcBooleanClippingResult(ll.Last, glr)
                 End If
                 ll.Add(bcr)
             Next
-            reppa.Items.Clear()
-            reppa.Items.Add(ll.Last)
+            If ll.Count > 0 Then
+                reppa.Items.Clear()
+                reppa.Items.Add(ll.Last)
+            End If
         End If
 
         Dim dps As New IfcProductDefinitionShape(reppa)
@@ -337,6 +340,7 @@ Partial Public Class cl_creaIFC
             qut.Description = "Superficie utile"
             Dim qvt = New IfcQuantityVolume(host.Database, "Volume netto", Volume)
             qvt.Description = "Volume netto"
+            Dim quantita As New List(Of IfcPhysicalQuantity) From {qut, qvt}
 
             ' Guards the division. Example: 75e9 mm³ / 25e6 mm² gives a mean net height of 3000
             ' mm.
@@ -346,7 +350,9 @@ Partial Public Class cl_creaIFC
                 QAN.Description = "Altezza netta media"
                 Dim sqi = New IfcSIUnit(host.Database, IfcUnitEnum.LENGTHUNIT, IfcSIPrefix.MILLI, IfcSIUnitName.METRE)
                 QAN.Unit = sqi
+                quantita.Add(QAN)
             End If
+            Dim eqSpazio = New IfcElementQuantity(classif, "BaseQuantities", quantita)
         End If
         Return classif
     End Function

@@ -2,5 +2,6 @@
 Namespace GeometryGym.Ifc
     Public Enum IfcLayerSetDirectionEnum
         AXIS2
+        AXIS3
     End Enum
 End Namespace

@@ -1,7 +1,7 @@
 ' Stand-in for GeometryGym.Ifc.IfcPhysicalSimpleQuantity: a named quantity with a value and a unit.
 Namespace GeometryGym.Ifc
     Public MustInherit Class IfcPhysicalSimpleQuantity
-        Inherits BaseClassIfc
+        Inherits IfcPhysicalQuantity
         Private ReadOnly mName As String
         Private ReadOnly mValue As Double
         Public Property Description As String
