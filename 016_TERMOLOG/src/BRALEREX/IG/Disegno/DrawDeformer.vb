@@ -64,7 +64,7 @@ Public Class DrawDeformer
     Public Shared Function getfsLF() As StringFormat
         If fsLF Is Nothing Then
             fsLF = New StringFormat
-            fsLF.Alignment = StringAlignment.Far
+            fsLF.Alignment = StringAlignment.Near
             fsLF.LineAlignment = StringAlignment.Far
         End If
         Return fsLF
@@ -73,7 +73,7 @@ Public Class DrawDeformer
         If fsLN Is Nothing Then
             fsLN = New StringFormat
             fsLN.Alignment = StringAlignment.Near
-            fsLN.LineAlignment = StringAlignment.Far
+            fsLN.LineAlignment = StringAlignment.Near
         End If
         Return fsLN
     End Function
