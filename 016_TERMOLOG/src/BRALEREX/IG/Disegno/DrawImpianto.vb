@@ -12,8 +12,14 @@ Partial Public Class DrawImpianto
         On Error Resume Next
 
 
-        ' These three run before the per-type replacements, so any later replacement of [g], [h]
-        ' or [l] finds them already filled. Demo mode shows "demo" instead of computed flow, head
+        If oggetto.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.Generatore Then
+            Originale = Replace(Originale, "[h]", CType(oggetto, clGeneratore).Altezza.ToString("N0"))
+            Originale = Replace(Originale, "[l]", CType(oggetto, clGeneratore).Larghezza.ToString("N0"))
+        End If
+
+        ' A generator's [h] and [l] are its height and width, filled above. These three run
+        ' before the per-type replacements, so any later replacement of [g], [h] or [l] finds
+        ' them already filled. Demo mode shows "demo" instead of computed flow, head
         ' loss and length.
         If pDemo Then
             Originale = Replace(Originale, "[g]", "demo l/h")
