@@ -581,13 +581,16 @@ Namespace TERMOLOG.IG
                                 pImpianto.collOggetti.Find(_nome).Bloccato = Not (pImpianto.collOggetti.Find(_nome).Bloccato)
                             Next
                         End If
+                        Exit For
                     End If
                 Next
+                Me.Edificio_Mostra()
+                Exit Sub
             End If
 
 
-            ' Plant mode does not return before this point, so the structure branch also runs on
-            ' the same node. Names starting with S carry the structure id after the S.
+            ' Plant mode returns before this point, so the structure branch runs only outside
+            ' plant mode. Names starting with S carry the structure id after the S.
             If Me.AdvTree1.SelectedNode.Name.StartsWith("S") Then
                 Dim NUOVOID As String = Me.AdvTree1.SelectedNode.Name.Substring(1)
                 Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture.GetStruttura(NUOVOID).Grafica.Bloccato = Not Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture.GetStruttura(NUOVOID).Grafica.Bloccato
@@ -705,9 +708,9 @@ Namespace TERMOLOG.IG
                     If Me.pImpianto.collOggetti(i).istanzaDisegno.Livello.ToLower = Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Nome.ToLower Then
                         If Me.pImpianto.collOggetti(i).Selezionato Then
 
-                            ' Rotation is set to 180, not increased by 180. An object at 90 ends
-                            ' at 180, and one already at 180 does not move.
-                            Me.pImpianto.collOggetti(i).istanzaDisegno.Rotazione = 180
+                            ' Rotation is increased by 180 and kept within 0-360. An object at 90
+                            ' ends at 270, and one at 180 ends at 0.
+                            Me.pImpianto.collOggetti(i).istanzaDisegno.Rotazione = (Me.pImpianto.collOggetti(i).istanzaDisegno.Rotazione + 180) Mod 360
                         End If
                     End If
 
