@@ -299,6 +299,20 @@ Partial Public Class IG
             dy = y2 - y1
         End If
 
+        ' With a single click the rotation angle is typed in a dialog, asked before anything is
+        ' pushed or cut, so cancelling leaves the drawing as it was.
+        Dim angoloDigitato As Single
+        If e_Ruota AndAlso pListaCLIC.Count = 1 Then
+            Using Ruota As New frmRuota
+                If Not Ruota.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    pListaCLIC.Clear()
+                    Modo_Cambia(E_MODO.E_SELEZIONA)
+                    Exit Sub
+                End If
+                angoloDigitato = Ruota.Angolo
+            End Using
+        End If
+
         Undo_Push(True)
 
         If OttimizzaPerImpianti Then
@@ -307,12 +321,9 @@ Partial Public Class IG
             If impiantocopiato.collOggetti.Count > 0 Then
                 If e_Ruota Then
                     Dim rAngolo As Single
-                    ' With a single click the angle is typed in a dialog. Cancelling leaves before
-                    ' any duplicate is added to the project.
+                    ' With a single click the angle is the one typed in the dialog above.
                     If pListaCLIC.Count = 1 Then
-                        Dim Ruota As New frmRuota
-                        If Not Ruota.ShowDialog = Windows.Forms.DialogResult.OK Then Exit Sub
-                        rAngolo = Ruota.Angolo
+                        rAngolo = angoloDigitato
                     Else
                         Dim vPrima As TERMOLOG.Archivi.ElementiGrafici.Struttura
                         vPrima = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Find(pGUIDPrimaStrutturaSelezionata)
@@ -352,9 +363,7 @@ Partial Public Class IG
                 If e_Ruota Then
                     Dim rAngolo As Single
                     If pListaCLIC.Count = 1 Then
-                        Dim Ruota As New frmRuota
-                        If Not Ruota.ShowDialog = Windows.Forms.DialogResult.OK Then Exit Sub
-                        rAngolo = Ruota.Angolo
+                        rAngolo = angoloDigitato
                     Else
                         Dim vPrima As TERMOLOG.Archivi.ElementiGrafici.Struttura
                         vPrima = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Find(pGUIDPrimaStrutturaSelezionata)
