@@ -88,6 +88,12 @@ Partial Public Class IG
                     ris_lista_da_levare.Add(pImpianto.collOggetti(i))
                 End If
 
+                ' Only one undo snapshot is taken per call, on the first selected element.
+                If ris_primo_giro Then
+                    Undo_Push(True)
+                    ris_primo_giro = False
+                End If
+
                 ' Radiators, fan coils and panels update their room from the original's position,
                 ' before the clone is added.
                 If pImpianto.collOggetti(i).isRadiatore Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), TERMOLOG.Archivi.clRadiatore))
@@ -95,12 +101,6 @@ Partial Public Class IG
                 If pImpianto.collOggetti(i).isPannello Then Impianti_AggiornaLocale(pImpianto.collOggetti(i).istanzaDisegno.x, pImpianto.collOggetti(i).istanzaDisegno.y, CType(pImpianto.collOggetti(i), TERMOLOG.Archivi.clPannello))
 
                 pImpianto.collOggetti.Add(oggettoHVASC_copy)
-
-                ' Only one undo snapshot is taken per call, on the first selected element.
-                If ris_primo_giro Then
-                    Undo_Push(True)
-                    ris_primo_giro = False
-                End If
 
             Next
 
@@ -439,7 +439,7 @@ Partial Public Class IG
 
         'aggiunta 2021
         'selezione anche dei piani di taglio
-        pEdificio.PianiDiTAglio.ForEach(Sub(p) p.Selezionato = True)
+        pEdificio.PianiDiTAglio.ForEach(Sub(p) p.Selezionato = selezionato)
 
         ' The first-selected GUID is reset before the properties panel is refreshed.
         Me.pGUIDPrimaStrutturaSelezionata = ""
