@@ -136,6 +136,7 @@ Partial Public Class IG
                 MonthText.Alignment = Entities.Text.alignmentType.MiddleCenter
                 MonthText.LayerName = "sunchart"
                 MonthText.Selectable = False
+                listaEntita.Add(MonthText)
             Next
             'dischetto interno solare
             Dim s As Mesh = Mesh.CreateSphere(p3DRaggio, 24, 24, Mesh.natureType.RichSmooth)
