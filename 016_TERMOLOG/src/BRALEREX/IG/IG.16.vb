@@ -206,12 +206,15 @@ Partial Public Class IG
             ' Resume Next, a missing clipboard image just skips the save and crop.
             Me.Viewport1.CopyToClipboardRaster(New System.Drawing.Size(500, 500))
             Dim sFile3d As String = System.IO.Path.Combine(Me.pFolderTemp, "thumb3d.bmp")
-            Clipboard.GetImage().Save(sFile3d)
+            Dim imgClip As Drawing.Image = Clipboard.GetImage()
+            imgClip.Save(sFile3d)
+            imgClip.Dispose()
             Dim x3d As Single = (500 * Me.Viewport1.Height) / Me.Viewport1.Width
             ' The crop height is 500 times the viewport's height-to-width ratio, and the width is
             ' 1.4444 times that. For an 900x600 viewport, x3d is 333.33, giving a 481x333 crop.
             Dim bOut As Drawing.Image = Strumenti.Immagini.Crop2(sFile3d, CInt(x3d * 1.4444444444444444), CInt(x3d))
             bOut.Save(sFile3d)
+            bOut.Dispose()
             Clipboard.Clear()
         End If
 
