@@ -232,7 +232,7 @@ Namespace TERMOLOG.IG
         Public Function IO_SalvaSuDisco(Optional ByVal percorso As String = "") As Boolean
             Try
                 If percorso = "" Then percorso = System.IO.Path.Combine(ClGlobal.folderTemp, "modelloIG.bin")
-                Viewport1.CreateGraphics()
+                Viewport1.CreateGraphics().Dispose()
                 ' Any existing file is deleted first. Any exception, including one from the
                 ' delete, makes the function return False.
                 If System.IO.File.Exists(percorso) Then System.IO.File.Delete(percorso)
