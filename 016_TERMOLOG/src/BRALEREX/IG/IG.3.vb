@@ -602,7 +602,7 @@ Namespace TERMOLOG.IG
 
                                 If SnappatoOrtogonale AndAlso Not ((ypunto - pt1.Y) * (ypunto - pt2.Y) <= 0 And (pxa - pt1.X) * (pxa - pt2.X) <= 0) Then Continue For
 
-                                If DistanzaDaRetta < LiminaAccettabile Then
+                                If DistanzaDaRetta < LiminaAccettabile AndAlso pListaCLIC.Count > 0 Then
 
                                     D2DImpianto.FromUserToPixel(yray, xray, xpunto1, ypunto1)
                                     D2DImpianto.PosizioneMouse_Snappato_MostraSimbolo = Bralerex.XCAD2D.D2D.Designer.Designer2D.ETIPOSNAP.VICINO_ORTOGONALE
@@ -748,10 +748,10 @@ Namespace TERMOLOG.IG
 
                         ' Under an ortho lock, background points are not used as exact targets,
                         ' but the magnet below still runs.
-                        If Not XGia Then
+                        DeltaX = Math.Abs(PuntoSel.X - xpunto)
+                        DeltaY = Math.Abs(PuntoSel.Y + ypunto)
 
-                            DeltaX = Math.Abs(PuntoSel.X - xpunto)
-                            DeltaY = Math.Abs(PuntoSel.Y + ypunto)
+                        If Not XGia Then
 
                             If DeltaX < LiminaAccettabile Then
                                 If DeltaY < LiminaAccettabile Then
