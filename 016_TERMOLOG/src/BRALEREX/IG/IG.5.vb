@@ -67,8 +67,10 @@ Partial Public Class IG
     Private Sub D2DImpianto_InputTastiera(ByVal Testo As String) Handles D2DImpianto.InputTastiera
         On Error Resume Next
         Testo = Trim(Testo)
-        'Coordinate polari
-        If Testo.Contains("<") Then
+        If Not Coordinate_Valide(Testo) Then
+            MsgBox(My.Resources.Formato_non_riconosciuto, MsgBoxStyle.Information, My.Resources.Attenzione)
+            'Coordinate polari
+        ElseIf Testo.Contains("<") Then
             If Testo.Contains("<<") Then
                 If pListaCLIC.Count > 1 Then
 
@@ -205,7 +207,7 @@ Partial Public Class IG
                 Testo = Replace(Testo, "@", "")
                 If pListaCLIC.Count = 0 Then
                     MsgBox(My.Resources.Introduci_almeno_un_punto, MsgBoxStyle.Information, My.Resources.Attenzione)
-                End If
+                Else
 
                 Dim Parametri() As String
                 Parametri = Split(Testo, ";")
@@ -228,6 +230,7 @@ Partial Public Class IG
                     Guide_Aggiungi(pListaCLIC(0).X, -pListaCLIC(0).Y, pListaCLIC(1).X, -pListaCLIC(1).Y)
                     pListaCLIC.RemoveAt(0)
                 End If
+                End If
 
                 'Assolute
             Else
@@ -244,7 +247,9 @@ Partial Public Class IG
                 pListaCLIC.Add(c)
 
                 'Al posto di premere invio, aggiungo involucro parete
-                If p_Modo = E_MODO.E_INSERT_MURO Then
+                If (p_Modo = E_MODO.E_INSERT_MURO OrElse p_Modo = E_MODO.E_INSERT_MURO_VETRATO) AndAlso pListaCLIC.Count < 2 Then
+                    ' The first point is kept as the start of the next segment.
+                ElseIf p_Modo = E_MODO.E_INSERT_MURO Then
                     Aggiungi_Involucro_Parete(pListaCLIC(0).X, pListaCLIC(0).Y, pListaCLIC(1).X, pListaCLIC(1).Y, pInputIDStruttura, InputSpessoreStruttura, False)
                     pListaCLIC.RemoveAt(0)
                 ElseIf p_Modo = E_MODO.E_INSERT_MURO_VETRATO Then
@@ -272,6 +277,23 @@ Partial Public Class IG
 
 
     End Sub
+
+    Private Function Coordinate_Valide(ByVal Testo As String) As Boolean
+        Dim Parti() As String
+        If Testo.StartsWith("@") Then
+            Testo = Replace(Testo, "@", "")
+        End If
+        If Testo.Contains("<<") Then
+            Parti = Split(Testo, "<<")
+        ElseIf Testo.Contains("<") Then
+            Parti = Split(Testo, "<")
+        ElseIf Testo.Contains(";") Then
+            Parti = Split(Testo, ";")
+        Else
+            Return True
+        End If
+        Return Parti.Length >= 2 AndAlso IsNumeric(Parti(0)) AndAlso IsNumeric(Parti(1))
+    End Function
 
     Private Sub d2dimpianto_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles D2DImpianto.MouseWheel
         On Error Resume Next
