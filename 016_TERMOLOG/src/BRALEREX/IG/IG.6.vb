@@ -89,9 +89,9 @@ Namespace TERMOLOG.IG
 
                     Ogg = New XCad.drawGuida(x1, y1, x2, y2, "", pEdificio.Livelli(ind_livello).LineeGuida(i).Colore, 1, GUID)
                     LineeX.Add(x1)
-                    LineeX.Add(y1)
+                    LineeY.Add(y1)
                     LineeX.Add(x2)
-                    LineeX.Add(y2)
+                    LineeY.Add(y2)
                     pListaSegGuide.Add(New Segment2D(x1, y1, x2, y2))
 
                 End If
@@ -178,10 +178,11 @@ Namespace TERMOLOG.IG
                             ' The cut line passes through the plane's origin with direction (CosX,
                             ' -CosY). Y is negated here as it is for the origin.
                             Dim retta_taglio As New Line2D(x1, y1, .CosX, -.CosY)
-                            puntoInt_SX = Line2D.GetIntersection(retta_taglio, rettangolo_SX).Value
-                            puntoInt_DX = Line2D.GetIntersection(retta_taglio, rettangolo_DX).Value
-                            PuntoInt_Su = Line2D.GetIntersection(retta_taglio, rettangolo_Su).Value
-                            PuntoInt_Gi = Line2D.GetIntersection(retta_taglio, rettangolo_Gi).Value
+                            ' A parallel edge gives no crossing; a point off the paper is used so the range test drops it.
+                            puntoInt_SX = Line2D.GetIntersection(retta_taglio, rettangolo_SX).GetValueOrDefault(New Point2D(-1, -1))
+                            puntoInt_DX = Line2D.GetIntersection(retta_taglio, rettangolo_DX).GetValueOrDefault(New Point2D(-1, -1))
+                            PuntoInt_Su = Line2D.GetIntersection(retta_taglio, rettangolo_Su).GetValueOrDefault(New Point2D(-1, -1))
+                            PuntoInt_Gi = Line2D.GetIntersection(retta_taglio, rettangolo_Gi).GetValueOrDefault(New Point2D(-1, -1))
 
                             ' Rounding to 0.1 lets crossings that fall exactly on the paper border
                             ' pass the range test below despite floating-point error.
