@@ -422,7 +422,7 @@ Partial Public Class IG
 
         ' se la geometria triangolata è vuota, il poligono tracciato non ha una geometria facilmente triangolabile e
         ' viene pertanto annullata la creazione dell'oggetto
-        If Err.Number <> 0 AndAlso Not myMesh.IsValid Then
+        If Err.Number <> 0 OrElse Not myMesh.IsValid Then
             MsgBox(My.Resources.I_punti_che_hai_definito_non_a, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
