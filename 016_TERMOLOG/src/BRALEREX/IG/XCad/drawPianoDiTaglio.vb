@@ -88,7 +88,7 @@ Public Class drawPianoDiTaglio
 
         pl = New D2DPolyLine(pllst, patLineaF)
         pl.doNotDrawPoints = True
-        pl.Id = Me.Id
+        pl.Id = GUID
         Me.mShapes.Add(pl)
         pllst = New List(Of D2DPoint)
         pllst.Add(New D2DPoint(x2 + vx * dimX, y2 + vy * dimX, patLineaF))
@@ -98,7 +98,7 @@ Public Class drawPianoDiTaglio
 
         pl = New D2DPolyLine(pllst, patLineaF)
         pl.doNotDrawPoints = True
-        pl.Id = Me.Id
+        pl.Id = GUID
         Me.mShapes.Add(pl)
 
         'testata
