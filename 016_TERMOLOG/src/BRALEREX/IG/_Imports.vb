@@ -1616,7 +1616,8 @@ Namespace TERMOLOG.IG
                                 ' uvalore at 0 for this surface.
                                 If elencoStrutture.ContainsKey(superficie.constructionIdRef & "-" & Opaca.E_TIPO.PARETE.ToString) Then
 
-                                    strutturaOpaca = elencoStrutture(superficie.constructionIdRef & "-" & Opaca.E_TIPO.PARETE.ToString)
+                                    strutturaOpaca = New Opaca
+                                    strutturaOpaca.FromXML(elencoStrutture(superficie.constructionIdRef & "-" & Opaca.E_TIPO.PARETE.ToString).ToXML())
                                     strutturaOpaca.Id = 0
                                     strutturaOpaca.SetTipo(tipoOpaca)
                                     strutturaOpaca.DisperdeVerso = verso
@@ -1640,6 +1641,7 @@ Namespace TERMOLOG.IG
                                         elencoStrutture_212.Add(strutturaOpaca.Nome.TrimEnd(), strutturaOpaca)
                                     End If
 
+                                    strutturaOpaca = elencoStrutture(codice)
                                     uvalore = strutturaOpaca.U
                                     id_Struttura = strutturaOpaca.Id
 
@@ -1666,7 +1668,8 @@ Namespace TERMOLOG.IG
 
                                 If elencoStrutture.ContainsKey(superficie.constructionIdRef & "-" & Opaca.E_TIPO.PARETE.ToString) Then
 
-                                    strutturaOpaca = elencoStrutture(superficie.constructionIdRef & "-" & Opaca.E_TIPO.PARETE.ToString)
+                                    strutturaOpaca = New Opaca
+                                    strutturaOpaca.FromXML(elencoStrutture(superficie.constructionIdRef & "-" & Opaca.E_TIPO.PARETE.ToString).ToXML())
                                     strutturaOpaca.Id = 0
                                     strutturaOpaca.SetTipo(tipoOpaca)
                                     strutturaOpaca.DisperdeVerso = verso
@@ -1685,6 +1688,7 @@ Namespace TERMOLOG.IG
                                         elencoStrutture_212.Add(strutturaOpaca.Nome, strutturaOpaca)
                                     End If
 
+                                    strutturaOpaca = elencoStrutture(codice)
                                     uvalore = strutturaOpaca.U
                                     id_Struttura = strutturaOpaca.Id
                                     cont212 += 1
@@ -2042,7 +2046,8 @@ Namespace TERMOLOG.IG
 
                                         If elencoStrutture.ContainsKey(codice) = True Then
 
-                                            opaco = elencoStrutture(codice)
+                                            opaco = New Opaca
+                                            opaco.FromXML(elencoStrutture(codice).ToXML())
                                             opaco.SetTipo(Opaca.E_TIPO.PORTA)
                                             opaco.Id = 0
                                             opaco.GUID = System.Guid.NewGuid().ToString()
@@ -2052,7 +2057,7 @@ Namespace TERMOLOG.IG
                                             opaco.DisperdeVerso = verso
                                             opaco.NomeDB = nomeDBRel
                                             opaco.ResettaAdduttanze(Nothing)
-                                            opaco.U = uvalore
+                                            If uvalore <> 0 Then opaco.U = uvalore
                                             opaco.writeOnDB(nomeDBRel, True, False, False, dbRel)
 
                                             elencoStrutture.Add(Nome_Struttura_Finestra, opaco)
