@@ -251,8 +251,10 @@ Public Class clDecoratore
             ' Format uses the current culture's separators, so 1234.5 may appear as "1,234.5" or
             ' "1.234,5".
             Originale = Replace(Originale, "[g]", Format(oggetto.istanzaCalcolo.Portata, "#,##0.0") & " l/h")
-            Originale = Replace(Originale, "[h]", Format(oggetto.istanzaCalcolo.PerditaTot, "#,##0.0") & " mmH2O")
-            Originale = Replace(Originale, "[l]", Format(oggetto.istanzaCalcolo.LunghezzaDiCalcolo, "#,##0.00") & " m")
+            If oggetto.TipoOggetto <> Archivi.clClasseBase.E_TIPO_OGGETTO.generatore Then
+                Originale = Replace(Originale, "[h]", Format(oggetto.istanzaCalcolo.PerditaTot, "#,##0.0") & " mmH2O")
+                Originale = Replace(Originale, "[l]", Format(oggetto.istanzaCalcolo.LunghezzaDiCalcolo, "#,##0.00") & " m")
+            End If
         End If
         Select Case oggetto.TipoOggetto
             Case Archivi.clClasseBase.E_TIPO_OGGETTO.adduzione
@@ -449,8 +451,8 @@ Public Class clDecoratore
         End If
 
         If scala = 0 Then scala = 1
-        Dim pn As New Pen(ScegliColore, 1)
-        Dim bk As New SolidBrush(ScegliColore)
+        Dim pn As New Pen(coloreBase, 1)
+        Dim bk As New SolidBrush(coloreBase)
         Dim normalPattern As New DesignPattern(pn, pn, pn, bk, bk, Brushes.Black)
 
         ' The font size is scaled relative to scala 40. Example: at scala 80 a 10 pt font becomes
