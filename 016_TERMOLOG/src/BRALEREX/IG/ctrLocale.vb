@@ -237,7 +237,7 @@ Public Class ctrLocale : Inherits System.Windows.Forms.UserControl
 
             c = CInt(gridTerminali(i, 1).Tag)
 
-            If c > 0 Then
+            If c >= 0 Then
 
                 carico0 = 0
                 carico1 = 0
