@@ -253,6 +253,7 @@ Public Class ctrSelettoreStrutture
         If spazioLibero < 100 Then spazioLibero = 200
         ColumnHeader1.Width = spazioLibero
         ColumnHeader5.Text = "VERSO"
+        ColumnHeader6.Text = ColumnHeader6.Text.Replace(" ↓", "").Replace(" ↑", "")
         Select Case tipoStruttura
             Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA
                 ColumnHeader1.Text = "SERRAMENTO"
@@ -277,6 +278,24 @@ Public Class ctrSelettoreStrutture
                 ColumnHeader2.Text = "S [mm]"
                 ColumnHeader4.Text = "U [W/m²K]"
                 If cerca Then listaStru.Columns.Remove(ColumnHeader3)
+            Case Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
+                Select Case tipoPrecalcolata
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PARETE
+                        ColumnHeader1.Text = "PARETE"
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.PAVIMENTO
+                        ColumnHeader1.Text = "PAVIMENTO"
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.SOFFITTO
+                        ColumnHeader1.Text = "SOFFITTO"
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.CASSONETTO
+                        ColumnHeader1.Text = "CASSONETTO"
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.E_PORTE
+                        ColumnHeader1.Text = "PORTA"
+                    Case Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.COPERTURA
+                        ColumnHeader1.Text = "COPERTURA"
+                End Select
+                ColumnHeader2.Text = "S [mm]"
+                ColumnHeader4.Text = "U [W/m²K]"
+                If cerca Then listaStru.Columns.Remove(ColumnHeader3)
         End Select
         If listaStru.ListViewItemSorter IsNot Nothing Then
             ' "↓" marks ascending order and "↑" descending.
@@ -289,9 +308,9 @@ Public Class ctrSelettoreStrutture
                 Case 2
                     ColumnHeader2.Text &= freccia
                 Case 3
-                    ColumnHeader3.Text &= freccia
+                    If listaStru.Columns.Contains(ColumnHeader3) Then ColumnHeader3.Text &= freccia Else ColumnHeader4.Text &= freccia
                 Case 4
-                    ColumnHeader4.Text &= freccia
+                    If listaStru.Columns.Contains(ColumnHeader3) Then ColumnHeader4.Text &= freccia Else ColumnHeader5.Text &= freccia
                 Case 5
                     ColumnHeader5.Text &= freccia
             End Select
