@@ -288,9 +288,11 @@ Public Class frmDiagnosi_3D
     Private Sub ScattaFoto()
         On Error Resume Next
         If ViewPort1.Entities Is Nothing OrElse ViewPort1.Entities.Count = 0 Then Exit Sub
-        ViewPort1.CopyToClipboardRaster()
         Dim FileN As String = getNextFile()
+        If FileN = "" Then Exit Sub
+        ViewPort1.CopyToClipboardRaster()
         Clipboard.GetImage.Save(FileN, System.Drawing.Imaging.ImageFormat.Png)
+        If IO.File.Exists(FileN) = False Then Exit Sub
         Clipboard.Clear()
         AggiungiAnteprima(FileN)
     End Sub
