@@ -160,6 +160,8 @@ Public Class frmRegistraSfondo : Inherits RensaTra.LogicalForm
             Dim Rettangolo As New Rectangle(DXFOxZLeft + DXFP_ScalaLeft * BMPDXLeft - wT / 2, DXFOyZLeft + DXFP_ScalaLeft * BMPDyLeft - hT / 2, wT, hT)
             'layer
             e.Graphics.DrawImage(bmp, Rettangolo, 0, 0, bmp.Width, bmp.Height, GraphicsUnit.Pixel, ia)
+            bmp.Dispose()
+            ia.Dispose()
 
         End If
 
@@ -183,6 +185,8 @@ Public Class frmRegistraSfondo : Inherits RensaTra.LogicalForm
         Me.ToolTip1.Hide(Me.TableLayoutPanel2)
         ' Any button other than left starts a pan, shown with the move cursor.
         If e.Button <> Windows.Forms.MouseButtons.Left Then PictureBoxLeft.Cursor = Cursors.SizeAll
+        oldxLeft2 = 0
+        oldyLeft2 = 0
     End Sub
 
     Private Sub PictureBoxLeft_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxLeft.MouseMove
@@ -270,6 +274,8 @@ Public Class frmRegistraSfondo : Inherits RensaTra.LogicalForm
             Dim Rettangolo As New Rectangle(DXFOxZRight + DXFP_ScalaRight * BMPDXRight - wT / 2, DXFOyZRight + DXFP_ScalaRight * BMPDyRight - hT / 2, wT, hT)
             'layer
             e.Graphics.DrawImage(bmp, Rettangolo, 0, 0, bmp.Width, bmp.Height, GraphicsUnit.Pixel, ia)
+            bmp.Dispose()
+            ia.Dispose()
 
         End If
 
@@ -285,12 +291,14 @@ Public Class frmRegistraSfondo : Inherits RensaTra.LogicalForm
         End If
         pen.Dispose()
 
-        PictureBoxLeft.Focus()
+        PictureBoxRight.Focus()
 
     End Sub
     Private Sub PictureBoxRight_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxRight.MouseDown
         Me.ToolTip1.Hide(Me.TableLayoutPanel2)
         If e.Button <> Windows.Forms.MouseButtons.Left Then PictureBoxRight.Cursor = Cursors.SizeAll
+        oldxRight2 = 0
+        oldyRight2 = 0
     End Sub
 
     Private Sub PictureBoxRight_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBoxRight.MouseMove
@@ -521,6 +529,8 @@ Public Class frmRegistraSfondo : Inherits RensaTra.LogicalForm
 
         DXFP_ScalaRight /= (RettangoloDXF.Width / PictureBoxRight.Width)
 
+        wT = DXFP_ScalaRight * bmpNew.Width / BMPP_ScalaRight
+        hT = DXFP_ScalaRight * bmpNew.Height / BMPP_ScalaRight
         RettangoloDXF = New Rectangle(DXFOxZRight + DXFP_ScalaRight * BMPDXRight - wT / 2, DXFOyZRight + DXFP_ScalaRight * BMPDyRight - hT / 2, wT, hT)
 
         If RettangoloDXF.Height > PictureBoxRight.Height Then
@@ -558,6 +568,8 @@ Public Class frmRegistraSfondo : Inherits RensaTra.LogicalForm
 
         DXFP_ScalaLeft /= (Rettangolo.Width / PictureBoxLeft.Width)
 
+        wT = DXFP_ScalaLeft * bmp.Width / BMPP_ScalaLeft
+        hT = DXFP_ScalaLeft * bmp.Height / BMPP_ScalaLeft
         Rettangolo = New Rectangle(DXFOxZLeft + DXFP_ScalaLeft * BMPDXLeft - wT / 2, DXFOyZLeft + DXFP_ScalaLeft * BMPDyLeft - hT / 2, wT, hT)
 
         ' A second shrink by the height ratio, applied only when the rebuilt rectangle is taller
