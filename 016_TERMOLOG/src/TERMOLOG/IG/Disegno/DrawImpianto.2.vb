@@ -150,10 +150,10 @@ Namespace TERMOLOG.IG.Disegno
                             ' The 0.6 × 0.3 × 1.2 body is placed on top of the riser, at height
                             ' hlivello + lcaldaia.
                             Piano3dMesh = Mesh.CreateBox(Lpannello, wpannello, hpannello)
-                            Piano3dMesh.Translate(ClasseBaseDisegno.Punti(0).X + lv - Lpannello / 2, ClasseBaseDisegno.Punti(0).Y + lv - wpannello / 2, hlivello + lcaldaia)
+                            Piano3dMesh.Translate(ClasseBaseDisegno.Punti(0).X + lv - Lpannello / 2, ClasseBaseDisegno.Punti(0).Y - wpannello / 2, hlivello + lcaldaia)
                             ' The body turns about the riser base by the drawing rotation. Turning
                             ' about a different point would move it off the riser.
-                            Piano3dMesh.Rotate(Rot, New Vector3D(0, 0, 1), New Point3D(ClasseBaseDisegno.Punti(0).X + lv, ClasseBaseDisegno.Punti(0).Y, hlivello))
+                            Piano3dMesh.Rotate(-Rot, New Vector3D(0, 0, 1), New Point3D(ClasseBaseDisegno.Punti(0).X + lv, ClasseBaseDisegno.Punti(0).Y, hlivello))
                             Piano3dMesh.Selected = obj.Selezionato
                             Piano3dMesh.Selectable = Not obj.Bloccato
                             Piano3dMesh.ColorMethod = colorMethodType.byLayer
@@ -465,6 +465,12 @@ Namespace TERMOLOG.IG.Disegno
                             ' visible.
                             If npezzi = 0 Then npezzi = 5
 
+                            If pDizionarioTubi.ContainsKey(.istanzaDisegno.Link) Then
+                                RaggioTubi = pDizionarioTubi(.istanzaDisegno.Link).FiExt / 1000
+                            Else
+                                RaggioTubi = 8.0# / 1000.0#
+                            End If
+
                             x = ClasseBaseDisegno.Punti(0).X
                             y = ClasseBaseDisegno.Punti(0).Y
 
@@ -486,12 +492,6 @@ Namespace TERMOLOG.IG.Disegno
 
                             ks = .istanzaDisegno.Rotazione * conversionUnit
                             yy = 0
-
-                            If pDizionarioTubi.ContainsKey(.istanzaDisegno.Link) Then
-                                RaggioTubi = pDizionarioTubi(.istanzaDisegno.Link).FiExt / 1000
-                            Else
-                                RaggioTubi = 8.0# / 1000.0#
-                            End If
 
                             For t As Integer = 1 To npezzi
 
@@ -527,6 +527,12 @@ Namespace TERMOLOG.IG.Disegno
                             x = ClasseBaseDisegno.Punti(0).X
                             y = ClasseBaseDisegno.Punti(0).Y
 
+                            If pDizionarioTubi.ContainsKey(.istanzaDisegno.Link) Then
+                                RaggioTubi = pDizionarioTubi(.istanzaDisegno.Link).FiExt / 1000
+                            Else
+                                RaggioTubi = 8.0# / 1000.0#
+                            End If
+
                             ' A zero calculation length gives a 0.1 riser, as for radiators.
                             Dim altezza As Single = obj.istanzaCalcolo.LunghezzaDiCalcolo
                             If altezza = 0 Then altezza = hUrtpm
@@ -543,12 +549,6 @@ Namespace TERMOLOG.IG.Disegno
                             Lista3D(Lista3D.Count - 1).Color = pColore3dTubi
 
                             ks = .istanzaDisegno.Rotazione * conversionUnit
-
-                            If pDizionarioTubi.ContainsKey(.istanzaDisegno.Link) Then
-                                RaggioTubi = pDizionarioTubi(.istanzaDisegno.Link).FiExt / 1000
-                            Else
-                                RaggioTubi = 8.0# / 1000.0#
-                            End If
 
                             ' blocco centrale
                             Piano3dMesh = Mesh.CreateBox(FcuAlt, spRadMarginaleZ, FcuLarg)
@@ -753,7 +753,7 @@ Namespace TERMOLOG.IG.Disegno
                                 RaggioTubi = 12.0# / 1000.0#
                             End If
                             If pDiametriCollegaProviene.ContainsKey(dynamicProviene.IDCollega_Proviene) = False Then
-                                pDizionarioProviene(cnt).istanzaCalcolo.Fi = RaggioTubi
+                                pDiametriCollegaProviene.Add(dynamicProviene.IDCollega_Proviene, RaggioTubi)
                             End If
 
 
