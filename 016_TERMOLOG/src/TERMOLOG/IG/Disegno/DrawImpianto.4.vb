@@ -952,7 +952,7 @@ Namespace TERMOLOG.IG.Disegno
                                             formaPannello.ToolTipText = codiceCompleto & pannello.Marca & " - " & pannello.Modello & " - Ø: " & pannello.De.ToString("0")
 
                                             If tcompleta <> "" Then
-                                                formadisegnoLinea.ToolTipText &= tcompleta
+                                                formaPannello.ToolTipText &= tcompleta
                                             End If
 
                                             oggetto.istanzaDisegno.Id = "P|" & GUIDLivello & "|" & pannello.GUID_Locale & "|" & oggetto.GUID & "|" & Indice
