@@ -118,9 +118,9 @@ Partial Public Class DrawImpianto
             Dim ColoreBollino As Color
             Select Case bollino
                 Case clClasseBase.E_BOLLINO.Bollino_Mandata
-                    ColoreBollino = Color.Blue
-                Case clClasseBase.E_BOLLINO.Bollino_Ritorno
                     ColoreBollino = Color.Red
+                Case clClasseBase.E_BOLLINO.Bollino_Ritorno
+                    ColoreBollino = Color.Blue
                 Case clClasseBase.E_BOLLINO.Bollino_Contatore
                     ColoreBollino = Color.Green
             End Select
