@@ -568,7 +568,7 @@ Partial Public Class Helper_gbXML
                                 For Each itemprog In pro.Items
                                     Select Case True
 
-                                        Case TypeOf itemh Is ProductName
+                                        Case TypeOf itemprog Is String
                                             ' Insert(0) puts this row before everything already in
                                             ' the list. Exit For keeps only one product row per
                                             ' ProgramInfo.
