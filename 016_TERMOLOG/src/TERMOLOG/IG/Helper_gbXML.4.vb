@@ -304,7 +304,7 @@ Partial Public Class Helper_gbXML
                     ' The id "zone GUID|level" must match the spaceIdRef built for unheated zones
                     ' in the surface pass, which uses the same form GUIDZona & "|" & s.IdLivello.
                     spaceGBXML.id = Progetto.IstanzaProprieta.gb_ZoneNon(z).GUIDZona & "|" & item.Key.Split("|")(1)
-                    spaceGBXML.zoneIdRef = Progetto.IstanzaProprieta.gb_ZoneNon(z).GUIDZona & "|" & item.Key.Split("|")(1)
+                    spaceGBXML.zoneIdRef = Progetto.IstanzaProprieta.gb_ZoneNon(z).GUIDZona
                     spaceGBXML.buildingStoreyIdRef = item.Value
                     spaceGBXML.conditionTypeSpecified = True
                     spaceGBXML.conditionType = GB_XML.conditionTypeEnum.Unconditioned
@@ -573,7 +573,7 @@ Partial Public Class Helper_gbXML
             Dim EndAdjacentSpace As Byte = AdjacentSpaceIDS.Count - 1
 
             For j = 0 To EndAdjacentSpace
-                surface.Items(j) = AdjacentSpaceIDGBXML2
+                surface.Items(j) = AdjacentSpaceIDS(j)
                 surface.ItemsElementName(j) = GB_XML.ItemsChoiceType6.AdjacentSpaceId
             Next
 
@@ -663,8 +663,9 @@ Partial Public Class Helper_gbXML
                 ' r value
                 Dim GBXMLRV As New GB_XML.Rvalue
                 GBXMLRV.unit = GB_XML.resistanceUnitEnum.SquareMeterKPerW
-                ' The R value is 1 divided by Lambda; for example, a Lambda of 0.5 gives 2.
-                GBXMLRV.Value = 1 / ListaStratigrafie(nOpa).Materiali(nMate).Lambda
+                ' The R value is the thickness in metres divided by Lambda; Spessore is in
+                ' millimetres, as declared for Thickness below.
+                GBXMLRV.Value = (ListaStratigrafie(nOpa).Materiali(nMate).Spessore / 1000) / ListaStratigrafie(nOpa).Materiali(nMate).Lambda
                 Mat(contaMAT).Items(0) = GBXMLRV
                 Mat(contaMAT).ItemsElementName(0) = GB_XML.ItemsChoiceType12.Rvalue
 
@@ -932,8 +933,8 @@ Partial Public Class Helper_gbXML
 
         Next
 
-        ' Zone elements are written only for the heated zones, read from index 1 like the space
-        ' loop.
+        ' Zone elements are written for the heated zones and then for the unheated zones, read
+        ' from index 1 like the space loops.
         For z = 1 To Progetto.IstanzaProprieta.gb_numZone
             Dim ZoneGBXML As New GB_XML.Zone
             ZoneGBXML.id = Progetto.IstanzaProprieta.gb_Zone(z).GUIDZona
@@ -949,7 +950,23 @@ Partial Public Class Helper_gbXML
             gbXML_Prov.Items(gbXML_ProvConta) = ZoneGBXML
         Next
 
+        For z = 1 To Progetto.IstanzaProprieta.gb_numZoneNon
+            Dim ZoneNonGBXML As New GB_XML.Zone
+            ZoneNonGBXML.id = Progetto.IstanzaProprieta.gb_ZoneNon(z).GUIDZona
 
+            ReDim ZoneNonGBXML.ItemsElementName(0)
+            ReDim ZoneNonGBXML.Items(0)
+            ZoneNonGBXML.ItemsElementName(0) = GB_XML.ItemsChoiceType22.Name
+            ZoneNonGBXML.Items(0) = Progetto.IstanzaProprieta.gb_ZoneNon(z).Nome
+
+            gbXML_ProvConta = gbXML_ProvConta + 1
+
+            ReDim Preserve gbXML_Prov.Items(gbXML_ProvConta)
+            gbXML_Prov.Items(gbXML_ProvConta) = ZoneNonGBXML
+        Next
+
+
+        Err.Clear()
         If (IO.File.Exists(nomefilexml)) Then
             IO.File.Delete(nomefilexml)
         End If
@@ -963,6 +980,11 @@ Partial Public Class Helper_gbXML
         fs = New IO.FileStream(nomefilexml, IO.FileMode.Create)
         serializer.Serialize(fs, gbXML_Prov)
         fs.Close()
+
+        If (Err.Number <> 0) Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Resources.Attenzione)
+            Exit Sub
+        End If
 
 
         MsgBox(My.Resources.Resources.Esportazione_effettuata, MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
