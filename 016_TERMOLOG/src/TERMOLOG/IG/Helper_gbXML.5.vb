@@ -201,9 +201,17 @@ Partial Public Class Helper_gbXML
         End If
 
         Dim baricentro = entityData.GetBaricentroParete
+        Dim centerX As Double = baricentro.X
+        Dim centerY As Double = baricentro.Y
+        ' A sloped roof is cut through the opening's own box center, since its tilted normal
+        ' makes the plane depend on X and Y too.
+        If entityData.IsCopertura Then
+            centerX = solidoApertura.BoxMax.X - (solidoApertura.BoxMax.X - solidoApertura.BoxMin.X) / 2
+            centerY = solidoApertura.BoxMax.Y - (solidoApertura.BoxMax.Y - solidoApertura.BoxMin.Y) / 2
+        End If
         ' For walls centerZ stays 0. With a horizontal normal the plane does not depend on the
         ' point's Z, so only the host barycenter's X and Y place it.
-        Dim Piano = New devDept.Geometry.Plane(New devDept.Geometry.Point3D(baricentro.X, baricentro.Y, centerZ), New devDept.Geometry.Vector3D(normal.X, normal.Y, normal.Z))
+        Dim Piano = New devDept.Geometry.Plane(New devDept.Geometry.Point3D(centerX, centerY, centerZ), New devDept.Geometry.Vector3D(normal.X, normal.Y, normal.Z))
         Dim sCurves As ICurve() = solidoApertura.Section(Piano.Equation)
 
         Return dammiPuntiPoligono(sCurves)
