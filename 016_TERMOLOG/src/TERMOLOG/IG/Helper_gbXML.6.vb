@@ -76,7 +76,7 @@ Namespace TERMOLOG.IG
                 Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicInches : Return 0.0000163871
                 Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicKilometers : Return 1000000000.0
                 Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicMeters : Return 1.0
-                Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicMiles : Return 416800000.0
+                Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicMiles : Return 4168000000.0
                 Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicMillimeters : Return 0.000000001
                 Case TERMOLOG.IG.GB_XML.volumeUnitEnum.CubicYards : Return 0.764555
             End Select
@@ -92,7 +92,7 @@ Namespace TERMOLOG.IG
                 Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareInches : Return 0.00064516
                 Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareKilometers : Return 1000000.0
                 Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareMeters : Return 1.0
-                Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareMiles : Return 259000.0
+                Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareMiles : Return 2590000.0
                 Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareMillimeters : Return 0.000001
                 Case TERMOLOG.IG.GB_XML.areaUnitEnum.SquareYards : Return 0.836127
             End Select
