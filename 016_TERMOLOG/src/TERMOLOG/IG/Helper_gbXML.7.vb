@@ -193,7 +193,7 @@ Partial Public Class Helper_gbXML
           plane = Polygon.GetPlane
           SBSC = Vector3D.DotProduct(plane.Normal, vTot)
           SBSC /= 2
-          SBSC *= conv
+          SBSC *= conv * conv
           pianoCreato = True
           vx = New Vector2D(plane.Normal.X, plane.Normal.Y)
 
@@ -219,10 +219,10 @@ Partial Public Class Helper_gbXML
 
       alfa = WW.Math.Vector2D.GetAngle(vx, vyPrd) * 180 / Math.PI
 
-      ' Each sector is 55° wide, so neighbours overlap by 10°, and the later test wins. An angle
-      ' of 70° falls in both NE and E, and ends as E.
-      alfa0 = -27.5
-      alfa1 = 27.5
+      ' Each sector is 45° wide, centred on its direction; an angle on a shared boundary takes
+      ' the later test. An angle of 70° falls in E.
+      alfa0 = -22.5
+      alfa1 = 22.5
       If alfa > 0 Then
         If alfa >= alfa0 And alfa <= alfa1 Then direzione = "N"
         alfa0 += 45
