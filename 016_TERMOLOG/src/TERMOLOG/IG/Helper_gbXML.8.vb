@@ -317,7 +317,7 @@ Namespace TERMOLOG.IG
                 fin.Fshut = 0.6
                 fin.DataModifica = Now
                 fin.Anno_Struttura = 2013
-                fin.IndiceZona_Struttura = 3
+                fin.IndiceZona_Struttura = ClGlobal.prog.istanzaComune.ZonaClimatica_INDICE
                 fin.siTrasm = False
                 fin.Calcolo_Completo()
                 fin.writeOnDB(nomeDBRel, True, False, False, sq)
@@ -344,12 +344,14 @@ Namespace TERMOLOG.IG
             mat.Tipo = Materiale.E_TIPO_MATERIALE.STANDARD
             mat.Categoria = "Varie"
             Dim conv2 As Double
+            Dim lambdaDaR As Boolean = False
             For i As Integer = 0 To mm.Items.Length - 1
                 Dim el = mm.Items(i)
                 Select Case True
                     Case TypeOf el Is GB_XML.Rvalue
                         ' The R-value is converted to m²K/W and then stored inverted. For example,
-                        ' 2 h·ft²·°F/Btu × 0.17611 = 0.352, which gives about 2.84. A zero R is
+                        ' 2 h·ft²·°F/Btu × 0.17611 = 0.352, which gives about 2.84 before it is
+                        ' scaled by the thickness once all items are read. A zero R is
                         ' left at zero instead of being divided. A later Conductivity item
                         ' overwrites this value.
                         mat.Lambda = CSng(CType(el, GB_XML.Rvalue).Value)
@@ -362,6 +364,7 @@ Namespace TERMOLOG.IG
                         mat.Lambda *= conv2
                         If mat.Lambda > 0 Then
                             mat.Lambda = 1 / mat.Lambda
+                            lambdaDaR = True
                         End If
                     Case TypeOf el Is GB_XML.SpecificHeat
                         mat.Capacita = CSng(CType(el, GB_XML.SpecificHeat).Value)
@@ -399,12 +402,13 @@ Namespace TERMOLOG.IG
                         mat.Spessore *= conv2
                     Case TypeOf el Is GB_XML.Conductivity
                         mat.Lambda = CSng(CType(el, GB_XML.Conductivity).Value)
+                        lambdaDaR = False
                         Select Case CType(el, GB_XML.Conductivity).unit
                             Case GB_XML.conductivityUnitEnum.BtuPerHourFtF
-                                ' For example, 0.1 Btu/(h·ft·°F) × 0.5778 ≈ 0.058 W/(m·K).
-                                conv2 = 0.5778 'W/(mK)
+                                ' For example, 0.1 Btu/(h·ft·°F) × 1.7307 ≈ 0.173 W/(m·K).
+                                conv2 = 1.7307 'W/(mK)
                             Case GB_XML.conductivityUnitEnum.WPerCmC
-                                conv2 = 0.01 'W/(mK)
+                                conv2 = 100 'W/(mK)
                             Case GB_XML.conductivityUnitEnum.WPerMeterK
                                 conv2 = 1
                         End Select
@@ -425,13 +429,13 @@ Namespace TERMOLOG.IG
                         mat.Ro = CSng(CType(el, GB_XML.Density).Value)
                         Select Case CType(el, GB_XML.Density).unit
                             Case GB_XML.densityUnitEnum.GramsPerCubicCm
-                                conv2 = 0.001
+                                conv2 = 1000
                             Case GB_XML.densityUnitEnum.KgPerCubicM
                                 conv2 = 1
                             Case GB_XML.densityUnitEnum.LbsPerCubicFt
-                                conv2 = 0.062428
+                                conv2 = 16.0185
                             Case GB_XML.densityUnitEnum.LbsPerCubicIn
-                                conv2 = 0.000036
+                                conv2 = 27679.9
                         End Select
                         mat.Ro *= conv2
                     Case TypeOf el Is GB_XML.RecycledContent
@@ -468,6 +472,10 @@ Namespace TERMOLOG.IG
                         End Select
                 End Select
             Next
+
+            If lambdaDaR AndAlso mat.Spessore > 0 Then
+                mat.Lambda *= mat.Spessore / 1000
+            End If
 
             ' An unnamed material whose code starts with "cavity", in any case, is treated as an
             ' air gap with fixed air properties. Its GUID becomes its name.
