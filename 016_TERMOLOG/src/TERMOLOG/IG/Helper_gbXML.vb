@@ -9,7 +9,11 @@ Partial Public Class Helper_gbXML
     Public Shared Function gbXML_Read(nomeFileXML As String) As gbXML
         On Error Resume Next
         Dim xmlSerializer1 As New XmlSerializer(GetType(gbXML))
-        Dim MyFileStream As New FileStream(nomeFileXML, FileMode.Open)
+        Dim MyFileStream As New FileStream(nomeFileXML, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+        If Err.Number <> 0 Then
+            MsgBox(My.Resources.String29 & Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Return Nothing
+        End If
         ' Earlier errors are cleared, so only the outcome of Deserialize decides whether the
         ' warning appears.
         Err.Clear()
