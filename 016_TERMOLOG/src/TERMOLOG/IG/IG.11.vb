@@ -539,9 +539,9 @@ Namespace TERMOLOG.IG
                             ' Only roof vertices within 0.05 of the click in both X and Y count,
                             ' and the closest one found is kept.
                             If pXPrec < 0.05 AndAlso pYPrec < 0.05 Then
-                                If diffo > pXPrec OrElse diffo > pYPrec Then
+                                If diffo > Math.Sqrt(pXPrec * pXPrec + pYPrec * pYPrec) Then
                                     retVal2 = facciata.Grafica.Punti3D(t).Z
-                                    diffo = Math.Min(pXPrec, pYPrec)
+                                    diffo = CSng(Math.Sqrt(pXPrec * pXPrec + pYPrec * pYPrec))
                                     trovatoZ = True
                                 End If
                             End If
@@ -569,7 +569,7 @@ Namespace TERMOLOG.IG
                                 pYPrec = pListaCLIC3D(pListaCLIC3D.Count - 1).Y
                             Else
                                 pXPrec = pXRisult
-                                pYPrec = pYRisult
+                                pYPrec = -pYRisult
                             End If
 
 
