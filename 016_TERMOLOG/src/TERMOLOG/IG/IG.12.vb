@@ -314,7 +314,9 @@ Partial Public Class IG
 
                             Dim s As TS
                             Dim mustUndo As Boolean = True
+                            Err.Clear()
                             Dim id As Integer = CInt(pm(1))
+                            If (Err.Number <> 0) Then Exit Select
                             ' Every floor structure on the current level gets the dropped id. The
                             ' undo snapshot is pushed once, before the first change.
                             For i = 0 To pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Count - 1
@@ -340,39 +342,47 @@ Partial Public Class IG
                                     ' dropped catalogue id.
                                     If (pImpianto.collOggetti(i).istanzaDisegno.Livello = pEdificio.Livelli(Livelli_LivelloCorrente).Nome) Then
                                         If (pImpianto.collOggetti(i).Selezionato) Then
-                                            ' mustUndo starts False here. Undo_Push repeats for
-                                            ' each selected object until one matches. After that
-                                            ' the flag only records that something was changed.
-                                            If Not (mustUndo) Then Undo_Push(True)
+                                            ' mustUndo starts False here. Undo_Push runs once,
+                                            ' before the first matching object is changed. After
+                                            ' that the flag only records that something was changed.
                                             ' The dropped letter must match the object type: G
                                             ' Generatore (idDB only, no readFromDB), C Collettore,
                                             ' T Tubo, P Pannello, R Radiatore, K Ventilconvettore,
                                             ' V Valvola, W Terna, U Curva.
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Generatore And pm(0) = "G") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Collettore And pm(0) = "C") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clCollettore).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Tubo And pm(0) = "T") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clTubo).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Pannello And pm(0) = "P") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clPannello).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Radiatore And pm(0) = "R") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clRadiatore).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Ventilconvettore And pm(0) = "K") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clVentilconvettore).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Valvola And pm(0) = "V") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clValvola).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Terna And pm(0) = "W") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clT).readFromDB(id, Nothing)
                                             End If
                                             If (pImpianto.collOggetti(i).TipoOggetto = Archivi.clClasseBase.E_TIPO_OGGETTO.Curva And pm(0) = "U") Then
+                                                If Not (mustUndo) Then Undo_Push(True)
                                                 mustUndo = True : pImpianto.collOggetti(i).idDB = id : CType(pImpianto.collOggetti(i), Termolog.Archivi.clCurva).readFromDB(id, Nothing)
                                             End If
                                         End If
