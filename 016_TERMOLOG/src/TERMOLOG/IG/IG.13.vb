@@ -172,6 +172,8 @@ Partial Public Class IG
                                     Else
                                         pImpianto.collOggetti.Item(l1).istanzaDisegno.Punti.Item(DrawingAction.DeformingPointNumber) =
                                             New PointF(i1, -i2)
+                                        sDeltaX = i1 - x1
+                                        sDeltaY = i2 + y1
                                     End If
 
                                     For l2 = 0 To D2DImpianto.GetSelectedShape.Count - 1
