@@ -45,6 +45,7 @@ Partial Public Class IG
                                 indexpadri.Add(PGuidTemp)
                                 ' An object linked to itself ends the walk here.
                                 If PGuidTemp <> -1 AndAlso PGuidTemp = pImpianto.collOggetti(PGuidTemp).istanzaDisegno.Link Then
+                                    pImpianto.collOggetti(PGuidTemp).Selezionato = True
                                     Exit While
                                 End If
                             End While
