@@ -443,6 +443,7 @@ Namespace TERMOLOG.IG
                         Riga = CType(pEdificio.Livelli(LivelloAppogio).SfondoDXF.ListaLinee(i), TERMOLOG.Archivi.DXF.CoordinatesCollector.LineaDXF)
                         ' Lines with no layer name are neither drawn nor added to the hit lists.
                         If (Riga.Layer = "") Then Continue For
+                        Layer = False
                         Layer = pDizionarioLayer(Riga.Layer)
 
                         If Layer Then
@@ -535,6 +536,7 @@ Namespace TERMOLOG.IG
                     Dim RigaT As TERMOLOG.Archivi.DXF.CoordinatesCollector.TestoDXF = Nothing
                     For i As Integer = 0 To pEdificio.Livelli(LivelloAppogio).SfondoDXF.ListTesti.Count - 1
                         RigaT = CType(pEdificio.Livelli(LivelloAppogio).SfondoDXF.ListTesti(i), TERMOLOG.Archivi.DXF.CoordinatesCollector.TestoDXF)
+                        Layer = False
                         Layer = pDizionarioLayer(RigaT.Layer)
                         If Layer Then
                             Dim p1 As New PointF(RigaT.p.X, RigaT.p.Y)
