@@ -417,9 +417,12 @@ Partial Public Class IG
             ny = oy + cx * raggio * PI_GRECO * d
 
             'Durante la scalatura fare in modo che l'angolo rimanga sempre uguale (stessi gradi)
+            t = New drawTesto
             t.Crea(nx, ny, stringa, StringAlignment.Near, StringAlignment.Center, angolo)
+            dove.LayerCollection.SelectedLayer.AddNewShape(t)
 
             'Disegna i quattro punti cardinali
+            t = New drawTesto
             nx = ox + (cx * raggio * PI_GRECO + 25) * c
             ny = oy + (cx * raggio * PI_GRECO + 25) * d
             If ore1 = 0 Then t.Crea(nx, ny, "N", StringAlignment.Near, StringAlignment.Center, angolo)
@@ -430,7 +433,7 @@ Partial Public Class IG
 
             raggio = odz
 
-            dove.LayerCollection.SelectedLayer.AddNewShape(t)
+            If ore1 = 90 Or ore1 = 180 Or ore1 = 270 Or ore1 = 0 Then dove.LayerCollection.SelectedLayer.AddNewShape(t)
 
             ' With a 15° step the labels run -90 … 165, 180, -165 …, so 180 is printed once and
             ' -180 never.
