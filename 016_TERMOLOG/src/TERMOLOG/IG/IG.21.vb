@@ -252,6 +252,7 @@ Partial Public Class IG
 
 
                 End If
+                f.Dispose()
 
 
             Else
