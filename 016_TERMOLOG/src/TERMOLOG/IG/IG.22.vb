@@ -441,10 +441,10 @@ Partial Public Class IG
                     pListaCLIC.Add(New PointF(x + F.RientranzaX, y - F.Profondita + F.RientranzaY))
                     pListaCLIC.Add(New PointF(x + F.RientranzaX, y - F.Profondita))
                     pListaCLIC.Add(New PointF(x, y - F.Profondita))
-                    ' The reversed L gets a full width and depth shift. With the defaults its
-                    ' outline spans x+0.3 to x+0.6 and y to y+0.4.
-                    xTranslateTemp = xTranslateTemp + F.Larghezza / 2
-                    yTranslateTemp = yTranslateTemp + F.Profondita / 2
+                    ' The reversed L gets the same half-size shift as the L-shape. With the
+                    ' defaults its outline spans x+0.15 to x+0.45 and y-0.2 to y+0.2.
+                    xTranslateTemp = F.Larghezza / 2
+                    yTranslateTemp = F.Profondita / 2
                 Case frmPoligonoAssegnato.eTipoPolCentrali.Centrale_tondeggiante
                     ' Twenty steps of pi/10 trace a full circle of radius Larghezza. Profondita
                     ' does not affect this shape.
