@@ -319,7 +319,6 @@ Namespace TERMOLOG.IG
             On Error Resume Next
             ' The overlap test runs before Undo_Push, so a rejected outline leaves no undo entry.
             If Locali_TestaSovrapposizione(lPunti, True) Then Exit Sub
-            Undo_Push(True)
 
 
             '  Perimetro chiusura
@@ -366,6 +365,7 @@ Namespace TERMOLOG.IG
                 MsgBox(My.Resources.Locale_non_riconosciuto & vbNewLine & My.Resources.Il_riconoscimento_automatico_d, MsgBoxStyle.Information, My.Resources.Attenzione)
                 Exit Sub
             End If
+            Undo_Push(True)
 
 
             nuovaStruttura.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.LOCALE
