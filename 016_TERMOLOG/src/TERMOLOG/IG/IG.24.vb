@@ -81,6 +81,8 @@ Namespace TERMOLOG.IG
 
 			Dim pavimentiPareggiati As New Dictionary(Of Integer, Integer)
 			Dim soffittiPareggiati As New Dictionary(Of Integer, Integer)
+			Dim pavimentiStratPareggiati As New Dictionary(Of Integer, Integer)
+			Dim soffittiStratPareggiati As New Dictionary(Of Integer, Integer)
 
 			Dim cs As SqlServerCe.SqlCeConnection = Nothing
 
@@ -165,6 +167,11 @@ Namespace TERMOLOG.IG
 					nuovoS.Tipo = Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
 
 					nuovoS.GUID = Guid.NewGuid.ToString()
+					If nuovoS.Codice.ToUpper.StartsWith("SOF") Then
+						nuovoS.Codice = "PAV" & nuovoS.Codice.Substring(3)
+					Else
+						nuovoS.Codice &= "_PAV"
+					End If
 					nuovoS.Nome = "Pavimento da " & nuovoS.Nome
 					nuovoS.writeOnDB(fDB, False, False, cs)
 
@@ -199,7 +206,7 @@ Namespace TERMOLOG.IG
 							Next
 							If uguali Then
 								'trovati i due
-								pavimentiPareggiati.Add(idPav, idSof)
+								pavimentiStratPareggiati.Add(idPav, idSof)
 								trovata = True
 								Exit For
 							End If
@@ -253,7 +260,7 @@ Namespace TERMOLOG.IG
 					nuovoS.Nome = "Soffitto da " & nuovoS.Nome
 					nuovoS.writeOnDB(fDB, True, False, False, cs)
 
-					pavimentiPareggiati.Add(CInt(dPavimento.id), nuovoS.Id)
+					pavimentiStratPareggiati.Add(CInt(dPavimento.id), nuovoS.Id)
 
 				End If
 
@@ -281,7 +288,7 @@ Namespace TERMOLOG.IG
 							Next
 							If uguali Then
 								'trovati i due
-								soffittiPareggiati.Add(idSof, idPav)
+								soffittiStratPareggiati.Add(idSof, idPav)
 								trovata = True
 								Exit For
 							End If
@@ -326,7 +333,7 @@ Namespace TERMOLOG.IG
 					nuovoS.Nome = "Pavimento da " & nuovoS.Nome
 					nuovoS.writeOnDB(fDB, True, False, False, cs)
 
-					soffittiPareggiati.Add(CInt(dSoffitto.id), nuovoS.Id)
+					soffittiStratPareggiati.Add(CInt(dSoffitto.id), nuovoS.Id)
 
 				End If
 			Next
@@ -377,8 +384,8 @@ Namespace TERMOLOG.IG
 								s.idDb = pavimentiPareggiati.Item(CInt(s.idDb))
 							End If
 						ElseIf s.TabellaDB = "KS" Then
-							If pavimentiPareggiati.ContainsKey(CInt(s.idDb)) Then
-								s.idDb = pavimentiPareggiati.Item(CInt(s.idDb))
+							If pavimentiStratPareggiati.ContainsKey(CInt(s.idDb)) Then
+								s.idDb = pavimentiStratPareggiati.Item(CInt(s.idDb))
 							End If
 						End If
 
@@ -407,8 +414,8 @@ Namespace TERMOLOG.IG
 								s.idDb = soffittiPareggiati.Item(CInt(s.idDb))
 							End If
 						ElseIf s.TabellaDB = "KS" Then
-							If soffittiPareggiati.ContainsKey(CInt(s.idDb)) Then
-								s.idDb = soffittiPareggiati.Item(CInt(s.idDb))
+							If soffittiStratPareggiati.ContainsKey(CInt(s.idDb)) Then
+								s.idDb = soffittiStratPareggiati.Item(CInt(s.idDb))
 							End If
 						End If
 						daInserire.Add(s)
