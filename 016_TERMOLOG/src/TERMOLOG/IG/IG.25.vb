@@ -63,6 +63,7 @@ Partial Public Class IG
 
                     oStruttura.Grafica.coordinateCoperturaManuali = frmPendenza.CtrFalda1.coordinateUtente
                 Else
+                    frmPendenza.Dispose()
                     Exit Sub
                 End If
             Else
@@ -71,6 +72,7 @@ Partial Public Class IG
                 oStruttura.ParametriCopertura = frmPendenza.CtrFalda1.GetDefault
 
             End If
+            frmPendenza.Dispose()
 
 
         End If
@@ -99,7 +101,7 @@ Partial Public Class IG
         ' Err is cleared here so the check below sees only errors raised by CreatePlanar.
         Err.Clear()
         oMesh = Mesh.CreatePlanar(lPunti3D, Mesh.natureType.Plain)
-        If Err.Number <> 0 AndAlso oMesh.IsValid.Equals(False) Then
+        If Err.Number <> 0 OrElse oMesh.IsValid.Equals(False) Then
             MsgBox(My.Resources.I_punti_che_hai_definito_non_a, MsgBoxStyle.Information, My.Resources.Attenzione)
             Exit Sub
         End If
@@ -172,11 +174,13 @@ Partial Public Class IG
 
                 oStruttura.Grafica.coordinateCoperturaManuali = frmPendenza.CtrFalda1.coordinateUtente
             Else
+                frmPendenza.Dispose()
                 Exit Sub
             End If
         Else
             oStruttura.ParametriCopertura = frmPendenza.CtrFalda1.GetDefault
         End If
+        frmPendenza.Dispose()
 
         Undo_Push(True)
         Dim lPunti3D As New List(Of devDept.Geometry.Point3D)
