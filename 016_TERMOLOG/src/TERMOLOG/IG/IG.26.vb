@@ -71,7 +71,7 @@ Partial Public Class IG
         On Error Resume Next
 
         'dato il punto, mi ritorna il nome del Muro e la distanza dall'origine di questo dalla colonnina selezionata
-        If vaiSenzaTest Or hitTest_SonoSuUnaOpacaAtXY(x, y, GUIDMuro, DistanzaDaP1, FaiClicDestro, False, False) Then
+        If vaiSenzaTest OrElse hitTest_SonoSuUnaOpacaAtXY(x, y, GUIDMuro, DistanzaDaP1, FaiClicDestro, False, False) Then
 
             'inserisce nel undo redo
             Undo_Push()
@@ -432,7 +432,6 @@ Partial Public Class IG
         Dim b As Boolean
         b = b Or nome.Contains("intonaco")
         b = b Or nome.Contains("assito")
-        b = b Or nome.Contains("cavit")
         Return b
     End Function
 
@@ -448,7 +447,6 @@ Partial Public Class IG
         Dim b As Boolean
         b = b Or nome.Contains("legno")
         b = b Or nome.Contains("assito")
-        b = b Or nome.Contains("cavit")
         Return b
     End Function
 
