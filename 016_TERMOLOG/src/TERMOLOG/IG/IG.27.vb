@@ -103,7 +103,7 @@ Partial Public Class IG
             End If
 
             'cancello il file json se presente (da un precedente import)
-            Dim nomeFileJSON As String = System.IO.Path.GetFileNameWithoutExtension(nomeFile) & ".json"
+            Dim nomeFileJSON As String = System.IO.Path.ChangeExtension(nomeFile, ".json")
             If System.IO.File.Exists(nomeFileJSON) Then System.IO.File.Delete(nomeFileJSON)
 
             ' The call blocks until the viewer exits. The JSON is expected beside the .ifc with
@@ -137,12 +137,16 @@ Partial Public Class IG
 
         Dim sRd As New StreamReader(nomeFile)
         Dim myJson As String = ""
-        ' Only the first line is read, so JSON written over several lines would be cut short
-        ' before deserialization.
-        myJson = sRd.ReadLine  'è una riga sola
+        Dim edificio As cl_Json_Edificio = Nothing
+        Try
+            ' Only the first line is read, so JSON written over several lines would be cut short
+            ' before deserialization.
+            myJson = sRd.ReadLine  'è una riga sola
 
-        Dim edificio = JsonConvert.DeserializeObject(Of cl_Json_Edificio)(myJson)
-        sRd.Close()
+            edificio = JsonConvert.DeserializeObject(Of cl_Json_Edificio)(myJson)
+        Finally
+            sRd.Close()
+        End Try
 
         ' A file without buildings stops the import before any level is changed.
         If edificio.altriedifici.Count = 0 Then
@@ -168,10 +172,10 @@ Partial Public Class IG
                     Dim nome As String = ""
                     If s.IsLocale Then
                         nome = progettoCorrente.IstanzaProprieta.GetGUIDZona(s.idZona)
-                        If nome <> "" Then Associazioni_id_GUID.Add(s.GUIDIFC, nome)
+                        If nome <> "" AndAlso Not Associazioni_id_GUID.ContainsKey(s.GUIDIFC) Then Associazioni_id_GUID.Add(s.GUIDIFC, nome)
                     ElseIf s.IsLocaleNon Then
                         nome = progettoCorrente.IstanzaProprieta.GetGUIDZonaNon(s.idZona)
-                        If nome <> "" Then Associazioni_id_nonGUID.Add(s.GUIDIFC, nome)
+                        If nome <> "" AndAlso Not Associazioni_id_nonGUID.ContainsKey(s.GUIDIFC) Then Associazioni_id_nonGUID.Add(s.GUIDIFC, nome)
                     End If
 
                 Next s
@@ -523,7 +527,7 @@ Partial Public Class IG
                 ' points describe its underside.
                 If (flagUnico = False AndAlso Abs(sl.poligono3d(0).z - livelloIFC.quota) * f2m > 1) Then
                     sl.tiposlab = cl_Json_Muro.e_tiposlab.roof
-                    g2p = sl.spessore * f2m
+                    g2p = sl.spessore
                     For p2 As Integer = 0 To sl.poligono3d.Count - 1
                         sl.poligono3d(p2).z -= g2p
                     Next
@@ -724,7 +728,8 @@ Partial Public Class IG
                         End If
                         If gs.EndsWith("-pav") OrElse gs.EndsWith("-sof") Then
                             If Not collOpache.Contains(gs) Then
-                                Dim opaca As Opaca = collOpache.Find(sl.idstrati.ToString)
+                                Dim opaca As New Opaca
+                                opaca.RetrieveFromId(nomeDBRel(), collOpache.Find(sl.idstrati.ToString).id, False, Nothing)
                                 opaca.id = 0
                                 Select Case [structure].Tipo
                                     Case ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.soffitto,
@@ -1095,6 +1100,7 @@ Partial Public Class IG
                                         [structure].Tipologia = String.Format("PORTA {0}", dicoNomePorte.Count.ToString)
                                         dicoNomePorte.Add(apertura.guid, [structure].Tipologia)
                                     End If
+                                    [structure].Tipologia = dicoNomePorte(apertura.guid)
                                     [structure].Spessore = mr.spessore * f2m
                                     [structure].Codice = String.Format("po{0}", Format(numPorte, "0000"))
                                     [structure].Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.porta
@@ -1142,11 +1148,10 @@ Partial Public Class IG
                                             precalcolata.DisperdeVerso = [structure].Verso
                                             precalcolata.U = apertura.lambda
                                             If precalcolata.U = 0 Then precalcolata.U = 1
-                                            If precalcolata.Yie = 0 Then precalcolata.U = 1
                                             precalcolata.Uunica = True
                                             precalcolata.Tipo = Precalcolata.E_TIPO_PRECALCOLATA.porta
                                             If pEdificio.IFC.SovraScriviMateriali Then
-                                                precalcolata.RetrieveFromGUID(nomeDBRel(), apertura.guid)    'reimposta anche l'id 
+                                                precalcolata.RetrieveFromGUID(nomeDBRel(), str)    'reimposta anche l'id 
                                                 If precalcolata.id = 0 Then
                                                     precalcolata.RetrieveFromNome(nomeDBRel(), precalcolata.Nome, Nothing)
                                                 End If
@@ -1187,6 +1192,7 @@ Partial Public Class IG
                                         [structure].Tipologia = String.Format("FINESTRA {0}", dicoNomeFinestre.Count.ToString)
                                         dicoNomeFinestre.Add(apertura.guid, [structure].Tipologia)
                                     End If
+                                    [structure].Tipologia = dicoNomeFinestre(apertura.guid)
                                     [structure].Spessore = mr.spessore * f2m
                                     [structure].Codice = "se" & Format(numFinestre, "0000")
                                     [structure].Tipo = ElementiGrafici.Struttura.E_TIPO_OGGETTO_DISPERSIONI.serramento
