@@ -381,7 +381,7 @@ Partial Public Class IG
                 D2DImpianto.LFinestra = 0
                 D2DImpianto.MostraTestoSpecchia = True
             ' All rotate variants of the background drawing share the rotate hint.
-            Case E_MODO.E_RUOTA_SFONDODXF, E_MODO.E_RUOTA, E_MODO.E_COPIA_RUOTA_SFONDODXF,
+            Case E_MODO.E_RUOTA_SFONDODXF, E_MODO.E_COPIA_RUOTA_SFONDODXF,
                 E_MODO.E_RUOTA_SFONDODXFVETT, E_MODO.E_RUOTA_SFONDODXFIMG
 
                 lblLivello.Text = ""
@@ -524,12 +524,12 @@ Partial Public Class IG
 
                 ' This branch uses the same empty-list rule as walls. The list is filled with
                 ' ceilings, and the retry after the selection dialog refills it through
-                ' Aggiorna_Pavimenti.
+                ' Aggiorna_Soffitti.
                 RaiseEvent Aggiorna_Soffitti(cmbStrutturaInInserimento)
                 If cmbStrutturaInInserimento.Items.Count = 0 Then
                     MsgBox(My.Resources.Devi_selezionare_le_strutture_, MsgBoxStyle.Information, My.Resources.Attenzione)
                     LinkLabelSelezionaAltreStrutture_LinkClicked(Nothing, Nothing)
-                    RaiseEvent Aggiorna_Pavimenti(cmbStrutturaInInserimento, True)
+                    RaiseEvent Aggiorna_Soffitti(cmbStrutturaInInserimento)
                     If cmbStrutturaInInserimento.Items.Count = 0 Then Exit Sub
                 End If
 
