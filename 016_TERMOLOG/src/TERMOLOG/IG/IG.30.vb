@@ -474,7 +474,7 @@ Partial Public Class IG
                     ' Roof windows restore p_LastFinestra, which is stored by the window and
                     ' glazed wall modes.
                     pInputIDStruttura = p_LastFinestra
-                Case E_MODO.E_INSERT_COPERTURA, E_MODO.E_INSERT_COPERTURA_ANGOLO
+                Case E_MODO.E_INSERT_COPERTURA, E_MODO.E_INSERT_COPERTURA_ANGOLO, E_MODO.E_INSERT_COPERTURA_VETRATA
                     pInputIDStruttura = p_LastCopertura
                 Case E_MODO.E_INSERT_SOFFITTO
                     pInputIDStruttura = p_LastSoffitto
@@ -514,10 +514,10 @@ Partial Public Class IG
         On Error Resume Next
         v1.Normalize()
         v2.Normalize()
-        ' Components are compared by absolute value, so opposite directions count as parallel. For
-        ' example, (1,0) and (-2,0) normalize to (1,0) and (-1,0), giving 1 - 1 = 0 on X and 0 on
-        ' Y, so the result is True. The 0.001 margin absorbs rounding after normalizing.
-        Modifica_Pareti_SpezzaPareti_SegmentiParalleli = (Abs(v1.X) - Abs(v2.X) < 0.001) And (Abs(v1.Y) - Abs(v2.Y) < 0.001)
+        ' The cross product is compared by absolute value, so opposite directions count as parallel. For
+        ' example, (1,0) and (-2,0) normalize to (1,0) and (-1,0), giving 1 * 0 - 0 * (-1) = 0,
+        ' so the result is True. The 0.001 margin absorbs rounding after normalizing.
+        Modifica_Pareti_SpezzaPareti_SegmentiParalleli = (Abs(v1.X * v2.Y - v1.Y * v2.X) < 0.001)
     End Function
 End Class
 End Namespace
