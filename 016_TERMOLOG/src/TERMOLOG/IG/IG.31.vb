@@ -152,6 +152,7 @@ Partial Public Class IG
             helper_CalcolaIntersezioniFraMuri(False, -1)
             Aggiorna(False)
         End If
+        Return True
     End Function
     Public Function Modifica_AllineaParetiSelezionateInOrizzontale() As Boolean
         On Error Resume Next
@@ -182,6 +183,7 @@ Partial Public Class IG
             helper_CalcolaIntersezioniFraMuri(False, -1)
             Aggiorna(False)
         End If
+        Return True
     End Function
     Public Function Modifica_AllineaParetiSelezionateInVerticale() As Boolean
         On Error Resume Next
@@ -211,6 +213,7 @@ Partial Public Class IG
             helper_CalcolaIntersezioniFraMuri(False, -1)
             Aggiorna(False)
         End If
+        Return True
     End Function
     ''' <summary>
     ''' Merges the two selected walls on the current level with a 10 degree tolerance, warning the
@@ -258,7 +261,6 @@ Partial Public Class IG
                 camberedAngle = True
             End If
         End If
-        Undo_Push(True)
         Dim Unione As Boolean
         ' Lengths are read before any point is moved, so the offset arithmetic below uses the
         ' original walls.
@@ -267,6 +269,7 @@ Partial Public Class IG
         If camberedAngle Then
             If Math.Abs(x11 - x21) < 0.001 And Math.Abs(y11 - y21) < 0.001 Then
                 Unione = True
+                Undo_Push(True)
                 muro1.Grafica.Punti(0) = New System.Drawing.PointF(x22, y22)
                 For k As Integer = 0 To pEdificio.Livelli(piano).Strutture.Count - 1
                     ' muro1's children are tested before muro2's are reassigned, so a child moved
@@ -283,6 +286,7 @@ Partial Public Class IG
                 Next
             ElseIf Math.Abs(x12 - x22) < 0.001 And Math.Abs(y12 - y22) < 0.001 Then
                 Unione = True
+                Undo_Push(True)
                 muro1.Grafica.Punti(1) = New PointF(x21, y21)
                 For k As Integer = 0 To pEdificio.Livelli(piano).Strutture.Count - 1
                     If pEdificio.Livelli(piano).Strutture(k).GUIDMadre = muro2.GUID Then
@@ -296,6 +300,7 @@ Partial Public Class IG
         Else
             If Math.Abs(x12 - x21) < 0.001 And Math.Abs(y12 - y21) < 0.001 Then
                 Unione = True
+                Undo_Push(True)
                 muro1.Grafica.Punti(1) = New PointF(x22, y22)
                 For k As Integer = 0 To pEdificio.Livelli(piano).Strutture.Count - 1
                     If pEdificio.Livelli(piano).Strutture(k).GUIDMadre = muro2.GUID Then
@@ -307,6 +312,7 @@ Partial Public Class IG
                 Next
             ElseIf Math.Abs(x11 - x22) < 0.001 And Math.Abs(y11 - y22) < 0.001 Then
                 Unione = True
+                Undo_Push(True)
                 muro1.Grafica.Punti(0) = New PointF(x21, y21)
                 For k As Integer = 0 To pEdificio.Livelli(piano).Strutture.Count - 1
                     ' The new start is muro2's start, so everything already on muro1 moves along
@@ -327,7 +333,7 @@ Partial Public Class IG
             Aggiorna(False)
             Return True
         Else
-            MsgBox(My.Resources.Posso_unire_due_pareti_in_un_u, MsgBoxStyle.Information, My.Resources.Unisci_due_pareti)
+            If Avvisa Then MsgBox(My.Resources.Posso_unire_due_pareti_in_un_u, MsgBoxStyle.Information, My.Resources.Unisci_due_pareti)
             Return False
         End If
     End Function
