@@ -255,6 +255,8 @@ Partial Public Class IG
             Aggiorna(False)
         End If
 
+        Return pTrovato
+
     End Function
 
     ''' <summary>
@@ -352,6 +354,8 @@ Partial Public Class IG
 
             Aggiorna(False)
         End If
+
+        Return pTrovato
 
 
     End Function
