@@ -248,35 +248,54 @@ Partial Public Class IG
                     End If
                 Next
 
-                strutturaPrimaEliminata.Grafica.Punti.Clear()
                 strutturaSecondaEliminata.Grafica.Punti.Clear()
 
-                ' Only the first two pieces are written: the first back into the original and the
-                ' second into the copy. Any further piece from the same cut is not assigned.
-                For i = 0 To totPoligoniRisultatoLettura.Count - 1
-                    If i = 0 Then ' Prima struttura
-                        For j = 0 To totPoligoniRisultatoLettura(i).Count - 1
-                            strutturaPrimaEliminata.Grafica.Punti.Add(New PointF(totPoligoniRisultatoLettura(i)(j).X, totPoligoniRisultatoLettura(i)(j).Y))
-                        Next
-                        If strutturaPrimaEliminata.isCopertura Then
-                            CopertureAggiornaPunti3D(strutturaPrimaEliminata)
+                ' The first piece is written back into the original, the second into the copy and
+                ' each further piece into a new copy added to the level. With fewer than two pieces
+                ' the original is kept whole.
+                If totPoligoniRisultatoLettura.Count >= 2 Then
+                    strutturaPrimaEliminata.Grafica.Punti.Clear()
+
+                    For i = 0 To totPoligoniRisultatoLettura.Count - 1
+                        If i = 0 Then ' Prima struttura
+                            For j = 0 To totPoligoniRisultatoLettura(i).Count - 1
+                                strutturaPrimaEliminata.Grafica.Punti.Add(New PointF(totPoligoniRisultatoLettura(i)(j).X, totPoligoniRisultatoLettura(i)(j).Y))
+                            Next
+                            If strutturaPrimaEliminata.isCopertura Then
+                                CopertureAggiornaPunti3D(strutturaPrimaEliminata)
+                            End If
+                        ElseIf i = 1 Then ' Seconda struttura
+                            For j = 0 To totPoligoniRisultatoLettura(i).Count - 1
+                                strutturaSecondaEliminata.Grafica.Punti.Add(New PointF(totPoligoniRisultatoLettura(i)(j).X, totPoligoniRisultatoLettura(i)(j).Y))
+                            Next
+                            If strutturaSecondaEliminata.isCopertura Then
+                                CopertureAggiornaPunti3D(strutturaSecondaEliminata)
+                            End If
+                        Else
+                            Dim strutturaAltra As Struttura = strutturaSecondaEliminata.Copia
+                            strutturaAltra.GUID = System.Guid.NewGuid.ToString
+                            strutturaAltra.Grafica.Punti.Clear()
+                            For j = 0 To totPoligoniRisultatoLettura(i).Count - 1
+                                strutturaAltra.Grafica.Punti.Add(New PointF(totPoligoniRisultatoLettura(i)(j).X, totPoligoniRisultatoLettura(i)(j).Y))
+                            Next
+                            If strutturaAltra.isCopertura Then
+                                CopertureAggiornaPunti3D(strutturaAltra)
+                            End If
+                            guidToSkip.Add(strutturaAltra.GUID)
+                            pEdificio.Livelli(livello).Strutture.Add(strutturaAltra)
                         End If
-                    ElseIf i = 1 Then ' Seconda struttura
-                        For j = 0 To totPoligoniRisultatoLettura(i).Count - 1
-                            strutturaSecondaEliminata.Grafica.Punti.Add(New PointF(totPoligoniRisultatoLettura(i)(j).X, totPoligoniRisultatoLettura(i)(j).Y))
-                        Next
-                        If strutturaSecondaEliminata.isCopertura Then
-                            CopertureAggiornaPunti3D(strutturaSecondaEliminata)
-                        End If
-                    End If
-                Next
+                    Next
+                End If
 
             Else
                 ' Nulla da raccordare
             End If
 
-            ' The copy is added after the scan, so it is not visited in this pass.
-            pEdificio.Livelli(livello).Strutture.Add(strutturaSecondaEliminata)
+            ' The copy is added after the scan, so it is not visited in this pass. A copy left
+            ' without points is not added.
+            If strutturaSecondaEliminata.Grafica.Punti.Count > 0 Then
+                pEdificio.Livelli(livello).Strutture.Add(strutturaSecondaEliminata)
+            End If
 
             passaggio += 1
         Loop While passaggio <= 1000
@@ -521,6 +540,7 @@ Partial Public Class IG
         Else
             Aggiorna(False)
         End If
+        Return fatto
     End Function
 
     Private Shared Sub CopertureAggiornaPunti3D(strutturaCopertura As Struttura)
