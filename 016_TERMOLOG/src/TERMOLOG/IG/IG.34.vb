@@ -67,7 +67,9 @@ Partial Public Class IG
 
                     ' This is where the two infinite axes cross. The first segment's split is made
                     ' here, and windows are cleaned around this point in both branches.
-                    Dim puntoIntersezioneRetteC As WW.Math.Point2D = Geometry.Line2D.GetIntersection(Aff2C, Aff1C).Value
+                    Dim intersezioneRetteC As WW.Math.Point2D? = Geometry.Line2D.GetIntersection(Aff2C, Aff1C)
+                    If Not intersezioneRetteC.HasValue Then Continue For
+                    Dim puntoIntersezioneRetteC As WW.Math.Point2D = intersezioneRetteC.Value
 
                     'RETTE INCIDENTI
                     '-IN LINEA RETTA TRO I MURI
