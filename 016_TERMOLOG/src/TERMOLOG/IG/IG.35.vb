@@ -73,8 +73,8 @@ Partial Public Class IG
 
             area.Add(New Point2D(dx - v.Y, dy + v.X))
 
-            area.Add(New Point2D(dx - v.Y, dy - v.X))
-            area.Add(New Point2D(dx2 - v.Y, dy2 - v.X))
+            area.Add(New Point2D(dx + v.Y, dy - v.X))
+            area.Add(New Point2D(dx2 + v.Y, dy2 - v.X))
             area.Add(New Point2D(dx2 - v.Y, dy2 + v.X))
 
             pt2 = New Point2D(dx2, dy2)
@@ -245,7 +245,7 @@ Partial Public Class IG
         'guardo se c'è almeno un oggetto selezionato: se è così ripristino solo loro, altrimenti tutti
         active = D2DImpianto.GetSelectedShape.Count > 0
         For i1 As Integer = 0 To pEdificio.Livelli.Count - 1
-            For ii As Integer = 1 To pEdificio.Livelli(livello).Strutture.Count - 1
+            For ii As Integer = 0 To pEdificio.Livelli(livello).Strutture.Count - 1
                 strutturaCorrente = pEdificio.Livelli(livello).Strutture(ii)
                 If active AndAlso Not strutturaCorrente.Grafica.Selezionata Then Continue For
                 res = True
