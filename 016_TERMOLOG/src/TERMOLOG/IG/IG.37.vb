@@ -33,7 +33,7 @@ Partial Public Class IG
                 For i = 0 To pImpianto.collOggetti.Count - 1
                     ' Level names are compared case-insensitively, so only objects on the current
                     ' level are considered.
-                    If pImpianto.collOggetti(i).istanzaDisegno.Livello.ToLower = pEdificio.Livelli(Livelli_LivelloCorrente).Nome.ToLower Then
+                    If pImpianto.collOggetti(i).istanzaDisegno IsNot Nothing AndAlso pImpianto.collOggetti(i).istanzaDisegno.Livello.ToLower = pEdificio.Livelli(Livelli_LivelloCorrente).Nome.ToLower Then
                         If pImpianto.collOggetti(i).Selezionato And pImpianto.collOggetti(i).GUID = p_LastGUIDImpianti Then
                             listaOggettiImpiantiSelezionati.Add(pImpianto.collOggetti(i))
                         End If
@@ -45,7 +45,7 @@ Partial Public Class IG
             ' This second pass adds the other selected objects on the current level. The last-GUID
             ' object is skipped here because the first pass already added it.
             For i = 0 To pImpianto.collOggetti.Count - 1
-                If pImpianto.collOggetti(i).istanzaDisegno.Livello.ToLower = pEdificio.Livelli(Livelli_LivelloCorrente).Nome.ToLower Then
+                If pImpianto.collOggetti(i).istanzaDisegno IsNot Nothing AndAlso pImpianto.collOggetti(i).istanzaDisegno.Livello.ToLower = pEdificio.Livelli(Livelli_LivelloCorrente).Nome.ToLower Then
                     If pImpianto.collOggetti(i).Selezionato Then
                         If pImpianto.collOggetti(i).GUID = p_LastGUIDImpianti Then
                             Continue For
@@ -283,6 +283,7 @@ Partial Public Class IG
                         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
                             Aggiorna(False)
                         End If
+                        f.Dispose()
 
                     End If
 
