@@ -465,6 +465,7 @@ Partial Public Class frmMAIN
         Else
             Dim f As New Termolog.frm_Ponte2(Nothing, 0, True, False, Me.FolderTemp, True)
             f.ShowDialog()
+            f.Dispose()
         End If
 
     End Sub
