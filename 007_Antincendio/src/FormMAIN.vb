@@ -1031,6 +1031,7 @@ Public Class FormMAIN
 
             End If
         End If
+        formTicket.Dispose()
     End Sub
 
     Private Sub Help_VideoCORSO(sender As Object, e As EventArgs)

@@ -514,6 +514,7 @@ Partial Public Class frmMAIN
             End If
         End If
 
+        frm.Dispose()
     End Sub
 
 

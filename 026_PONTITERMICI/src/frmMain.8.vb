@@ -331,6 +331,7 @@ Partial Public Class frmMain
 
         End If
 
+        Ticket.Dispose()
     End Sub
 
     Private Sub Help_VideoCORSO(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -660,6 +660,7 @@ Partial Public Class frmMAIN
                 End If
             End If
         End If
+        frmTicket.Dispose()
     End Sub
 
 

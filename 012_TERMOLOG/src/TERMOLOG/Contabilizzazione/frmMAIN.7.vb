@@ -11,7 +11,7 @@ Partial Public Class frmMAIN
     Inherits DevComponents.DotNetBar.RibbonForm
 
     ''' <summary>
-    ''' Only Enter starts a search, and the box text is appended to the FAQ query as typed.
+    ''' Only Enter starts a search, and the box text is escaped and appended to the FAQ query.
     ''' </summary>
     Private Sub txtSearchForHelp_KeyDown(sender As Object, e As KeyEventArgs) Handles txtSearchForHelp.KeyDown
         On Error Resume Next
@@ -63,6 +63,7 @@ Partial Public Class frmMAIN
                 End If
             End If
         End If
+        f.Dispose()
     End Sub
 
     Private Sub btnHelp_HaspLog_Click(sender As Object, e As EventArgs) Handles btnHelp_HaspLog.Click

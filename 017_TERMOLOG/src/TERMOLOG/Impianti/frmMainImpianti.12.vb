@@ -715,6 +715,7 @@ Partial Public Class frmMainImpianti
                 End If
             End If
         End If
+        f.Dispose()
     End Sub
 
     Private Sub btnHelp_HaspLog_Click(sender As Object, e As EventArgs) Handles btnHelp_HaspLog.Click

@@ -635,6 +635,7 @@ Partial Public Class frmSolareFotovoltaico
 
         End If
 
+        frm.Dispose()
     End Sub
 
     Private Sub btnHelp_HaspLog_Click(sender As System.Object, e As System.EventArgs) Handles btnHelp_HaspLog.Click

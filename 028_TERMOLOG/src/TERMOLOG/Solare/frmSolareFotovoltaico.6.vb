@@ -80,6 +80,7 @@ Partial Public Class frmSolareFotovoltaico
                 End If
             End If
         End If
+        frmTicket.Dispose()
     End Sub
 
     Private Sub Help_VideoCORSO(sender As Object, e As EventArgs)

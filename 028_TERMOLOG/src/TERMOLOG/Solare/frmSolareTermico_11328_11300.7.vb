@@ -422,6 +422,7 @@ Partial Public Class frmSolareTermico_11328_11300
 			End If
 		End If
 
+		frm.Dispose()
 	End Sub
 
 	Private Sub btnHelp_HaspLog_Click(sender As System.Object, e As System.EventArgs) Handles btnHelp_HaspLog.Click

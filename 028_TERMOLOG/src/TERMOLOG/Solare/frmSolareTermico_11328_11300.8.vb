@@ -239,6 +239,7 @@ Partial Public Class frmSolareTermico_11328_11300
 
             End If
         End If
+        dlg.Dispose()
     End Sub
 
 
