@@ -132,7 +132,7 @@ Namespace Archivio
         ''' <param name="writer">processo di scrittura</param>
         ''' <remarks></remarks>
         Public Sub WriteXml(ByVal writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
-            On Error Resume Next
+            On Error GoTo 0
             writer.WriteStartElement("docfoto")
             writer.WriteElementString("titolo", Me.Titolo)
             writer.WriteElementString("descrizione", Me.Descrizione)
