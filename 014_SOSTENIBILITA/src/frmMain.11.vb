@@ -1838,7 +1838,6 @@ Partial Public Class frmMain
                 ' Nominal power is efficiency times the drawn area.
                 PPV.Potenza = PPV.efficienza * AreeFotovoltaico(PPV.GUID)
 
-                Pannello_Solare.cmbGradoVentilazione = 0
                 Pannello_Solare.CaricoEl_Convenevlarix = False
 
                 Pannello_Solare.Pannelli = New List(Of clSolare.SingoloPannello)
@@ -1870,7 +1869,7 @@ Partial Public Class frmMain
                 PPV.Superficie = Pannello_Solare.AreaINPUT_o_MinimaNecessaria
                 PPV.SuperficieDisponibile = AreeFotovoltaico(PPV.GUID)
 
-                S.produzioneFoto = Pannello_Solare.EnergiaCaptataConvertitaAnnuale
+                S.produzioneFoto += Pannello_Solare.EnergiaCaptataConvertitaAnnuale
 
                 For k As Integer = 0 To cmbIGEDIFICIO
 
@@ -1941,13 +1940,14 @@ Partial Public Class frmMain
         clSostenibilita_Raccomandazioni.AggiornaRaccomandazioni(ilProgetto)
 
         ' The results panel is rebuilt on every run. Its scroll position is saved before the old
-        ' control is dropped and restored after New_Load.
+        ' control is disposed and restored after New_Load.
         mousePos = New System.Drawing.Point(0, 0)
 
         If Not ctrRisultati Is Nothing Then
 
             mousePos = ctrRisultati.GetPosizioneScrollBar
 
+            ctrRisultati.Dispose()
             ctrRisultati = Nothing
 
         End If
