@@ -473,7 +473,7 @@ Partial Public Class IG
 
 
                                 solidoAlbero = mesh3DSct.ConvertToSolid
-                                alberi3D.Add(modello, CType(solidoAlbero.Clone, Solid))
+                                alberi3D(modello) = CType(solidoAlbero.Clone, Solid)
 
 
                             End If
@@ -1002,8 +1002,8 @@ Partial Public Class IG
                         '** gestisco eventuali vuoti
                         '*******************************************************************
                         Dim localiAll As List(Of TERMOLOG.Archivi.ElementiGrafici.Struttura)
-                        ' GetFinestre returns the openings hosted by this structure. Each of them
-                        ' needs an entry in DizionarioStrutture under the key built below.
+                        ' GetFinestre returns the openings hosted by this structure. Those without
+                        ' an entry in DizionarioStrutture under the key built below are skipped.
                         localiAll = pEdificio.Livelli(LivelloCorrenteDB).Strutture.GetFinestre(CurStruttura.GUID, False)
 
 
@@ -1024,6 +1024,7 @@ Partial Public Class IG
                             ' boxes; here the type part is 2.
                             chiavestru = "2|" & curLocale.idDb.ToString
 
+                            If Not progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(chiavestru) Then Continue For
                             Dim xStru = progettoCorrente.IstanzaProprieta.DizionarioStrutture(chiavestru)
 
                             Dim dx As Single
@@ -1050,7 +1051,7 @@ Partial Public Class IG
                             ' ********************
 
                             PoligonoExtrudePlanar.ExtrudePlanar(0, 0, CurStruttura.Spessore)
-                            PoligonoExtrudePlanar.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ)
+                            PoligonoExtrudePlanar.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ, New Point3D(posX, posY, 0))
                             ' ********************
                             Dim vSolido As Solid = PoligonoExtrudePlanar.ConvertToSolid
                             Dim VS() As Solid
@@ -1072,6 +1073,7 @@ Partial Public Class IG
                             Dim PoligonoExtrudeFinestra As Mesh
                             PoligonoExtrudeFinestra = Mesh.CreatePlanar(poligonoLocale, Mesh.natureType.Smooth)
                             PoligonoExtrudeFinestra.ExtrudePlanar(0, 0, 0.05)
+                            PoligonoExtrudeFinestra.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ, New Point3D(posX, posY, 0))
                             ' The glass plate is the outline minus the inner outlines, 0.05 thick.
                             Dim solidoFinestraVuoto As Solid = PoligonoExtrudeFinestra.ConvertToSolid
                             For r = 0 To xStru.poligoniinterni.Count - 1
@@ -1085,7 +1087,7 @@ Partial Public Class IG
                                 Dim poligonoMeshInterno As Mesh
                                 poligonoMeshInterno = Mesh.CreatePlanar(mtrxPt, Mesh.natureType.Smooth)
                                 poligonoMeshInterno.ExtrudePlanar(0, 0, 0.05)
-                                poligonoMeshInterno.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ)
+                                poligonoMeshInterno.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ, New Point3D(posX, posY, 0))
 
                                 Dim vuotoMeshInterno As Solid = poligonoMeshInterno.ConvertToSolid
                                 Dim subtractresult As Solid()
@@ -1116,6 +1118,7 @@ Partial Public Class IG
                             poligonoFince.ColorMethod = colorMethodType.byEntity
                             ' This flat face at mid-thickness carries curLocale, so picking a
                             ' floor opening finds it.
+                            poligonoFince.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ, New Point3D(posX, posY, 0))
                             poligonoFince.Translate(0, 0, CurStruttura.Spessore / 2)
                             entità3d.Add(poligonoFince.ConvertToSolid)
                             entità3d(entità3d.Count - 1).EntityData = curLocale
@@ -1135,6 +1138,7 @@ Partial Public Class IG
                                     Else
                                         verticalBar = New Bar(poligonoLocale(i), poligonoLocale(i + 1), 0.06, 4)
                                     End If
+                                    verticalBar.Rotate(PI * curLocale.Grafica.AngoloRotazione / 180, Vector3D.AxisZ, New Point3D(posX, posY, 0))
                                     verticalBar.ColorMethod = colorMethodType.byEntity
 
                                     entità3d.Add(verticalBar)
@@ -1205,6 +1209,7 @@ Partial Public Class IG
                             chiavestru = "2|" & curLocale.idDb.ToString
 
 
+                            If Not progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(chiavestru) Then Continue For
                             Dim xStru = progettoCorrente.IstanzaProprieta.DizionarioStrutture(chiavestru)
 
                             Dim dx As Single
@@ -1387,6 +1392,7 @@ Partial Public Class IG
                                     chiavestru = "2|" & curLocale.idDb.ToString
 
 
+                                    If Not progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(chiavestru) Then Continue For
                                     Dim xStru = progettoCorrente.IstanzaProprieta.DizionarioStrutture(chiavestru)
 
 

@@ -711,7 +711,7 @@ Partial Public Class IG
                                     End If
                                 Next
                                 albero3d = meshAlbero.ConvertToSolid()
-                                alberi3D.Add(suffisso, albero3d.Clone())
+                                alberi3D(suffisso) = albero3d.Clone()
                             End If
 
                             xTrasl = New devDept.Geometry.Vector3D(1, 0, 0)
@@ -895,6 +895,7 @@ Partial Public Class IG
                                     ' Placed as trees are: +90 degrees about X, moved to
                                     ' centroAlbero at the origin, then turned by Angolo in place.
                                     s.Rotate(Math.PI / 2, vecVerticale)
+                                    s.Scale(scale_oggetto)
                                     s.Translate(struttura.centroAlbero.X, struttura.centroAlbero.Y, origineY3D)
                                     s.Rotate(struttura.Angolo * Math.PI / 180, New devDept.Geometry.Vector3D(0, 0, 1), New devDept.Geometry.Point3D(struttura.centroAlbero.X, struttura.centroAlbero.Y, 0))
 
@@ -1115,6 +1116,7 @@ Partial Public Class IG
                         ' top and an HSotto-to-HSotto2 bottom.
                         If struttura.Grafica.Punti.Count = 5 Then
                             myBar3D = New List(Of devDept.Geometry.Point3D)
+                            listatesti = TreD_Creapoligono(struttura)
 
                             struttura.GetVertex(ck1, ck2, ck3, ck4)
 
@@ -1461,9 +1463,10 @@ Partial Public Class IG
 
                                 heightp = str3D.H / 2
                                 If heightp = 0 Then heightp = 0.01
-                                ' The key has the form type|idDb used in DizionarioStrutture, and
-                                ' this lookup expects it to exist.
+                                ' The key has the form type|idDb used in DizionarioStrutture.
+                                ' Openings without an entry are skipped.
                                 keyS = 2 & "|" & str3D.idDb.ToString
+                                If Not progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(keyS) Then Continue For
 
                                 mysk = progettoCorrente.IstanzaProprieta.DizionarioStrutture(keyS)
 
@@ -1490,7 +1493,7 @@ Partial Public Class IG
 
                                 Finestra.ExtrudePlanar(0, 0, struttura.Spessore)
 
-                                Finestra.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ)
+                                Finestra.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ, New devDept.Geometry.Point3D(paarxs, paarys, 0))
 
                                 ' When Difference gives Nothing the floor stays uncut and no
                                 ' opening is recorded.
@@ -1510,6 +1513,7 @@ Partial Public Class IG
                                 Dim finestra2Dm As devDept.Eyeshot.Entities.Mesh = Mesh.CreatePlanar(Punti3D, Mesh.natureType.Smooth)
 
                                 finestra2Dm.ExtrudePlanar(0, 0, 0.05)
+                                finestra2Dm.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ, New devDept.Geometry.Point3D(paarxs, paarys, 0))
 
                                 Dim finestra2D As devDept.Eyeshot.Entities.Solid = finestra2Dm.ConvertToSolid()
                                 For i As Integer = 0 To mysk.poligoniinterni.Count - 1
@@ -1524,7 +1528,7 @@ Partial Public Class IG
 
                                     Dim finesta2Dm As devDept.Eyeshot.Entities.Mesh = Mesh.CreatePlanar(poliInternFFralliC, Mesh.natureType.Smooth)
                                     finesta2Dm.ExtrudePlanar(0, 0, 0.05)
-                                    finesta2Dm.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ)
+                                    finesta2Dm.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ, New devDept.Geometry.Point3D(paarxs, paarys, 0))
 
                                     If Not devDept.Eyeshot.Entities.Solid.Difference(finestra2D, finesta2Dm.ConvertToSolid()) Is Nothing Then
                                         finestra2D = devDept.Eyeshot.Entities.Solid.Difference(finestra2D, finesta2Dm.ConvertToSolid())(0)
@@ -1555,6 +1559,7 @@ Partial Public Class IG
                                 finestrabackup2D.Selectable = Not str3D.Grafica.Bloccato
                                 finestrabackup2D.ColorMethod = colorMethodType.byEntity
                                 ' The pane sits half the slab thickness above the outline.
+                                finestrabackup2D.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ, New devDept.Geometry.Point3D(paarxs, paarys, 0))
                                 finestrabackup2D.Translate(0, 0, struttura.Spessore / 2)
 
                                 entità3d.Add(finestrabackup2D.ConvertToSolid())
@@ -1579,6 +1584,7 @@ Partial Public Class IG
                                         Else
                                             barponte = New Bar(Punti3D(mi2), Punti3D(mi2 + 1), 0.06, 4)
                                         End If
+                                        barponte.Rotate((Math.PI * str3D.Grafica.AngoloRotazione) / 180, devDept.Geometry.Vector3D.AxisZ, New devDept.Geometry.Point3D(paarxs, paarys, 0))
                                         barponte.ColorMethod = colorMethodType.byEntity
                                         If pEdificio.My_Settings_ColoriStrutture = 12 Then
                                             barponte.Color = Color.Green
@@ -1833,6 +1839,7 @@ Partial Public Class IG
                                         Dim paaryss As Single = str3D.Grafica.Punti.Item(0).Y
 
                                         keyS = 2 & "|" & str3D.idDb.ToString
+                                        If Not progettoCorrente.IstanzaProprieta.DizionarioStrutture.ContainsKey(keyS) Then Continue For
                                         mysk = progettoCorrente.IstanzaProprieta.DizionarioStrutture(keyS)
 
                                         ReDim Preserve Punti3D(mysk.poligonoesterno.punti.Length)
@@ -1970,9 +1977,7 @@ Partial Public Class IG
                                             Viewport1.ActiveViewport.Labels.Add(putente)
                                         End If
 
-                                        If pEdificio.Layers.LayerVisibile("PontiTermici_Verticali") AndAlso mysk.haPonteAssociato Then
-                                            ' Requires Archivi.ClGlobal.prog.Wizard to be set
-                                            ' whenever skylight bridges are shown.
+                                        If pEdificio.Layers.LayerVisibile("PontiTermici_Verticali") AndAlso mysk.haPonteAssociato AndAlso Archivi.ClGlobal.prog IsNot Nothing AndAlso Archivi.ClGlobal.prog.Wizard IsNot Nothing Then
                                             Select Case Archivi.ClGlobal.prog.Wizard.IG_Ponti_Lucernari_modo
                                                 Case 0 ' PT trilaterale
                                                     Dim barponte As Bar
@@ -2129,6 +2134,7 @@ Partial Public Class IG
                         ' afterwards.
                         Dim y_e As Single = origineY3D
                         isFloating = False
+                        Geometria = Nothing
 
                         struttura.GetVertex(ck1, ck2, ck3, ck4)
 
@@ -2332,9 +2338,11 @@ Partial Public Class IG
                                 ' The end point is pulled in by 0.01 from dz + Lunghezza.
                                 dy = dz + str.Lunghezza - 0.01
 
-                                ' vers_z is the wall's outward normal. Frames, handles, boxes and
-                                ' shutters are offset along it.
+                                ' vers_z is the wall's outward normal, or the normal to its axis
+                                ' when no room is set. Frames, handles, boxes and shutters are
+                                ' offset along it.
                                 Dim vers_z As WW.Math.Vector2D = struttura.VersoreEsterno
+                                If struttura.GUIDLocale = "" Then vers_z = New WW.Math.Vector2D(yi, -xi)
 
                                 ' Doors, and windows with no entry in DizionarioStrutture, get a
                                 ' generic rectangular frame with a handle. Other windows use their
@@ -2436,10 +2444,10 @@ Partial Public Class IG
                                         maniglib.Translate(vers_z.X * (str.Finestra_Allineamento_UserInput - spessfinte), vers_z.Y * (str.Finestra_Allineamento_UserInput - spessfinte), 0)
                                         maniglicb.Translate(vers_z.X * (str.Finestra_Allineamento_UserInput - spessfinte), vers_z.Y * (str.Finestra_Allineamento_UserInput - spessfinte), 0)
                                     Else
-                                        curva.Translate(yi * (-spessfinte), xi * (-spessfinte), 0)
-                                        patisera.Translate(yi * (-spessfinte), xi * (-spessfinte), 0)
-                                        maniglib.Translate(yi * (-spessfinte), xi * (-spessfinte), 0)
-                                        maniglicb.Translate(yi * (-spessfinte), xi * (-spessfinte), 0)
+                                        curva.Translate(vers_z.X * (-spessfinte), vers_z.Y * (-spessfinte), 0)
+                                        patisera.Translate(vers_z.X * (-spessfinte), vers_z.Y * (-spessfinte), 0)
+                                        maniglib.Translate(vers_z.X * (-spessfinte), vers_z.Y * (-spessfinte), 0)
+                                        maniglicb.Translate(vers_z.X * (-spessfinte), vers_z.Y * (-spessfinte), 0)
                                     End If
 
                                     Disegna_GetGrafica(str, c)
@@ -2594,8 +2602,8 @@ Partial Public Class IG
                                         curva2.Translate(vers_z.X * (str.Finestra_Allineamento_UserInput - spessTelaio), vers_z.Y * (str.Finestra_Allineamento_UserInput - spessTelaio), 0)
                                         curva2.ExtrudePlanar(vers_z.X * spessTelaio, vers_z.Y * spessTelaio, 0)
                                     Else
-                                        curva2.ExtrudePlanar(yi * spessTelaio, xi * spessTelaio, 0)
-                                        curva2.Translate(-yi * (alt_t), -xi * (alt_t), 0)
+                                        curva2.ExtrudePlanar(vers_z.X * spessTelaio, vers_z.Y * spessTelaio, 0)
+                                        curva2.Translate(-vers_z.X * (alt_t), -vers_z.Y * (alt_t), 0)
                                     End If
                                     ' gl also serves as the pivot for flipped bridge bars and as
                                     ' the width source for the blinds further down; both read its
@@ -2618,6 +2626,7 @@ Partial Public Class IG
                                     ' The mesh is not needed once it has been converted.
                                     curva2.Dispose()
 
+                                    Dim heightpFinestra As Single = heightp
                                     ' cassonetto
                                     If mysk.haCassonettoAssociato Then
 
@@ -2630,8 +2639,8 @@ Partial Public Class IG
                                             ' A box above has its base at the window top. A box
                                             ' below has its top at the sill.
                                             If mysk.Cassonetto_Sopra.Item(kk) = True Then
-                                                ' heightp is overwritten here. After this loop it
-                                                ' holds the last box's base height, and the shutter
+                                                ' heightp is overwritten here and restored to the
+                                                ' window top after this loop, since the shutter
                                                 ' outline below reads it.
                                                 heightp = str.HDaTerra + str.H
                                             Else
@@ -2698,13 +2707,14 @@ Partial Public Class IG
 
                                     End If
 
+                                    heightp = heightpFinestra
                                     ' With a room, the pane is moved alt_t back from the user
                                     ' alignment, which is halfway through the frame depth.
                                     geoF = Mesh.CreatePlanar(Punti3D, Mesh.natureType.Smooth)
                                     If Not struttura.GUIDLocale = "" Then
                                         geoF.Translate(vers_z.X * (str.Finestra_Allineamento_UserInput - alt_t), vers_z.Y * (str.Finestra_Allineamento_UserInput - alt_t), 0)
                                     Else
-                                        geoF.Translate(yi * (-alt_t), xi * (-alt_t), 0)
+                                        geoF.Translate(vers_z.X * (-alt_t), vers_z.Y * (-alt_t), 0)
                                     End If
 
                                     Disegna_GetGrafica(str, c)
@@ -2732,7 +2742,7 @@ Partial Public Class IG
                                         Viewport1.ActiveViewport.Labels.Add(putente)
                                     End If
 
-                                    If pEdificio.Layers.LayerVisibile("PontiTermici_Verticali") AndAlso mysk.haPonteAssociato Then
+                                    If pEdificio.Layers.LayerVisibile("PontiTermici_Verticali") AndAlso mysk.haPonteAssociato AndAlso Archivi.ClGlobal.prog IsNot Nothing AndAlso Archivi.ClGlobal.prog.Wizard IsNot Nothing Then
                                         ' Bridge layout comes from IG_Ponti_Serramenti_modo: 0
                                         ' draws every edge, 1 the edges at the lowest Z, 2 the
                                         ' edges whose ends share X or Y but differ in Z.
