@@ -291,7 +291,9 @@ Public Class frmDiagnosi_3D
         Dim FileN As String = getNextFile()
         If FileN = "" Then Exit Sub
         ViewPort1.CopyToClipboardRaster()
-        Clipboard.GetImage.Save(FileN, System.Drawing.Imaging.ImageFormat.Png)
+        Dim img As System.Drawing.Image = Clipboard.GetImage
+        img.Save(FileN, System.Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
         If IO.File.Exists(FileN) = False Then Exit Sub
         Clipboard.Clear()
         AggiungiAnteprima(FileN)

@@ -202,7 +202,7 @@ Partial Public Class IG
     ''' </summary>
     Private Function generaQTO_calcolaVPP(ByVal stru As Struttura, ByVal Dimensione As Single, ByVal listaf As List(Of Struttura)) As Single
         Dim resVPPT As Single = 0
-        If listaf.Count > 0 Then
+        If Not IsNothing(listaf) AndAlso listaf.Count > 0 Then
             Dim nPorte As Single = 0
             Dim nFin As Single = 0
             Dim areaPorte As Single = 0
@@ -278,7 +278,9 @@ Partial Public Class IG
 
             ' pSostenibilita is passed as senzalimite, which raises the slot limit from 4 to 100.
             nomefile = Immagine_getNomeImg(pFolderTemp, "Allegati\datiedificio-view3d-", pSostenibilita)
-            System.Windows.Forms.Clipboard.GetImage.Save(nomefile, ImageFormat.Png)
+            Dim img As System.Drawing.Image = System.Windows.Forms.Clipboard.GetImage
+            img.Save(nomefile, ImageFormat.Png)
+            img.Dispose()
             System.Windows.Forms.Clipboard.Clear()
             tipoImg = "Prospetto 3D"
         Else
@@ -322,7 +324,9 @@ Partial Public Class IG
             ' Sharing uses the same folder and prefixes as Immagine_Salva but always the 4-slot
             ' limit, so it can overwrite the oldest saved view image.
             nomefile = Immagine_getNomeImg(pFolderTemp, "Allegati\datiedificio-view3d-")
-            System.Windows.Forms.Clipboard.GetImage.Save(nomefile, ImageFormat.Png)
+            Dim img As System.Drawing.Image = System.Windows.Forms.Clipboard.GetImage
+            img.Save(nomefile, ImageFormat.Png)
+            img.Dispose()
             System.Windows.Forms.Clipboard.Clear()
             s = "Prospetto 3D"
         Else
@@ -334,6 +338,7 @@ Partial Public Class IG
         If frm.ShowDialog = DialogResult.OK Then
 
         End If
+        frm.Dispose()
     End Sub
     ''' <summary>
     ''' Returns the path for the next image: folder, then nomefile, then the slot number, then

@@ -362,7 +362,9 @@ Public Class ctr_3D
 
         Dim nomefile As String = getNextFile()
 
-        Clipboard.GetImage().Save(nomefile, System.Drawing.Imaging.ImageFormat.Png)
+        Dim img As System.Drawing.Image = Clipboard.GetImage()
+        img.Save(nomefile, System.Drawing.Imaging.ImageFormat.Png)
+        img.Dispose()
         Clipboard.Clear()
         If Not File.Exists(nomefile) Then Exit Sub
 
