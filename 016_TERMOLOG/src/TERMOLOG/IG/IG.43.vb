@@ -102,7 +102,7 @@ Partial Public Class IG
                             If bott.Tipo = TERMOLOG.Archivi.Edificio.Bottone.ETIPO_BOTTONE.Radiatore_Piastra Or bott.Tipo = TERMOLOG.Archivi.Edificio.Bottone.ETIPO_BOTTONE.Radiatore_Vettore Then
                                 ' Button coordinates are divided by the drawing scale and Y is
                                 ' negated to land in the polygon's coordinate space.
-                                Dim pt As New WW.Math.Point2D(bott.X / pEdificio.Livelli(Livelli_LivelloCorrente()).SfondoDXF.Scala, -bott.Y / pEdificio.Livelli(Livelli_LivelloCorrente()).SfondoDXF.Scala)
+                                Dim pt As New WW.Math.Point2D(bott.X / pEdificio.Livelli(l).SfondoDXF.Scala, -bott.Y / pEdificio.Livelli(l).SfondoDXF.Scala)
 
                                 If poligonoZona.IsInside(pt) Then
 
