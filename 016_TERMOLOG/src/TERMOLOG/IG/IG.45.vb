@@ -971,6 +971,7 @@ Partial Public Class IG
 
                                 'rettangolo o poligono
                                 Poligono2 = StrutturaOrigine.Grafica.GetPoligono(0, 0, nextGrafica, False, False)
+                                If Poligono2 Is Nothing Then Continue For
 
                                 If TestZone Then
                                     If nextGrafica.Left < PoligonoLocaleEstremiPlus.Left And _
