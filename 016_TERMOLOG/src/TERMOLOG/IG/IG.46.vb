@@ -167,7 +167,7 @@ Partial Public Class IG
                                             sExec += $",Volume={Str(.VolumeNetto)}"
                                         End If
                                         If .DimensioniAuto Then
-                                            sExec += $",HNetta={Str(.VolumeNetto / .SuperficieUtile)}"
+                                            sExec += $",HNetta={Str(If(.SuperficieUtile <> 0, .VolumeNetto / .SuperficieUtile, 0))}"
                                         End If
                                         .SuperficieLorda = area + .AreaStruttureCircostanti
                                     Else
@@ -220,7 +220,7 @@ Partial Public Class IG
                                 If Dispersioni_CalcolaLocaleConCopertura(pEdificio.Livelli(j).Strutture.Item(z), j, False, Nothing) Then
                                     If .DimensioniAuto Then
                                         sExec += $"{Str(.VolumeNetto)},"
-                                        sExec += $"{Str(.VolumeNetto / .SuperficieUtile)})"
+                                        sExec += $"{Str(If(.SuperficieUtile <> 0, .VolumeNetto / .SuperficieUtile, 0))})"
                                     End If
                                     .SuperficieLorda = area + .AreaStruttureCircostanti
                                 Else
@@ -242,14 +242,16 @@ Partial Public Class IG
                                 cmd.Parameters.Clear()
                                 cmd.Parameters.AddWithValue("@locale", If(.Codice, ""))
                                 cmd.Parameters.AddWithValue("@guid", If(.GUID, ""))
+                                Err.Clear()
                                 cmd.ExecuteNonQuery()
+                                Dim inserito As Boolean = (Err.Number = 0)
                                 cmd.Parameters.Clear()
 
                                 'prendo l'id del locale da settare
                                 cmd.CommandText = "SELECT @@IDENTITY"
                                 Dim objid As Object = cmd.ExecuteScalar
 
-                                If objid IsNot DBNull.Value Then
+                                If inserito AndAlso objid IsNot DBNull.Value Then
                                     .idLocale = CLng(objid)
                                 End If
 
