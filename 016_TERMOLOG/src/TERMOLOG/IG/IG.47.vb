@@ -294,7 +294,7 @@ Partial Public Class IG
                                         VolumeFuoriSpessoreCopertura += (vol2 * locale.deltaHSopra / ListaSpessoriCoperture(i))
                                     End If
 
-                                    If vol2 < 0.1 Then Continue For 'questo significherebbe che una copertura ha tagliato il pavimento, ma che tale volume è quasi nullo, quindi ignoro e cerco la prossima copertura
+                                    If vol2 < 0.1 Then Exit For 'questo significherebbe che una copertura ha tagliato il pavimento, ma che tale volume è quasi nullo, quindi ignoro e cerco la prossima copertura
                                     ' A shared slab (Divisore > 1) counts half.
                                     If ListaIsCoperturaDaTaglio(i) Then vol2 = vol2 / 2
 
