@@ -138,10 +138,12 @@ Partial Public Class IG
                 elencoPareteVsTerreno.Clear()
                 maxLunghVsEsterno.Clear()
                 maxLunghVsTerreno.Clear()
+                struttureEscluse.Clear()
 
                 'per ogni elemento parete
                 Dim tempParListPav As List(Of Archivi.ElementiGrafici.Struttura) = pEdificio.listaPareti.FindAll(AddressOf PavimentoPerimetriSelection)
                 strDB = Nothing
+                Sceltopav = Nothing
                 areaIntMin = 0
                 volTot = 0
                 ' Net level height × floor area, e.g. 2.7 × 50 = 135, stored later as Volume.
@@ -572,6 +574,7 @@ Partial Public Class IG
                 End If
 
                 If Zlung > 0 Then
+                    If areaParete = 0 Then pav.z = 0
                     pav.z += Zmed / Zlung
                     pav.Zh = Zmed / Zlung
                 End If
@@ -608,15 +611,14 @@ Partial Public Class IG
                 swPav.AppendLine(String.Format(vbTab & "zh: {0}", pav.Zh.ToString))
                 swPav.AppendLine(String.Format(vbTab & "h: {0}", pav.Hpav.ToString))
 
-                ' Epsilon is set after this call, so the recalculation sees the value the record
-                ' held before.
-                pav.RicalcolaPavimento(Nothing)
-
                 pav.Epsilon = 0
 
                 If perimetroEsposto > 0 Then
                     pav.Epsilon = areaFin / perimetroEsposto
                 End If
+
+                ' Epsilon is set before this call, so the recalculation sees the current value.
+                pav.RicalcolaPavimento(Nothing)
 
                 pav.WriteOnDB(nomeDBRel, True)
                 Dispersioni_SalvaPavimenti_SistemaGruppo(strPavCorrente)
