@@ -57,7 +57,7 @@ Namespace TERMOLOG.IG
             Dim apporti As String
 
             ' A failing statement is skipped and execution goes on with the next one, so a failed
-            ' lookup or insert does not stop the routine.
+            ' lookup does not stop the routine. A failed insert into Dispersioni returns 0.
             On Error Resume Next
 
             ' Reset first, so an element that now passes every check is no longer flagged.
@@ -344,7 +344,9 @@ Namespace TERMOLOG.IG
                           "GUIDDispersione,Codice,crono,Area,AreaDetratta,idZona,idlocale,tipo,sonda,escludi,k,idstruttura,tipostru,nome,direzione,avetro,t,psi,epsilon,sm,riflettanza,apportosolare,schermo,verso,FattoreEsposizione,gruppo, indexMaggPonteTermico11300,Btrg11300,AreaNetta,AreaSingola,AreaSingolaNetta,indexAmbienteConfinante11300,GUIDStrutturaAssociata,Nelementi,MaggPonteTermico11300,GUIDGrafica,GUIDApporti,NonSostituibile,gamma,beta,boolSpecificaGamma,cmbtetto,livello,xbari,ybari,zbari,vx,vy,hk" &
                           ") VALUES (" & apporti
                 cmd.CommandText = apporti
+                Err.Clear()
                 cmd.ExecuteNonQuery()
+                If Err.Number <> 0 Then Return 0
 
                 ' This runs on the same command and connection right after the insert, so it
                 ' returns the identity of the row just written. That id is also the function

@@ -27,8 +27,8 @@ Partial Public Class IG
     Inherits System.Windows.Forms.UserControl
 
     Private Function Dispersioni_SalvaRigaNON(ByVal cmd As SqlServerCe.SqlCeCommand, ByVal cnn As SqlServerCe.SqlCeConnection, ByVal idz As Integer, ByVal idl As Integer, ByVal crono As Integer, ByVal nomes As String, ByVal ids As Integer, ByVal area As Double, ByVal k As Double, ByVal verso As String, ByVal direzione As String, ByVal guidgrafica As String, ByVal tipo As TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA, ByVal Tabella As String, ByVal stru As Struttura, ByVal detrai As Boolean, ByVal areadetratta As Single, ByVal AreaNetta As Single) As Integer
-        ' Errors do not propagate. A failing statement is skipped and the next one runs, so even a
-        ' failed insert still reaches the identity read.
+        ' Errors do not propagate. A failing statement is skipped and the next one runs. A failed
+        ' insert into DispersioniNon returns 0.
         On Error Resume Next
         stru.Malata = False
         ' The zone id is stored as non-negative; for example, -3 becomes 3.
@@ -122,7 +122,9 @@ Partial Public Class IG
         ' in the same order as this column list.
         stringaInsert = "INSERT INTO DispersioniNon (GUIDDispersione,Codice,crono,nome,Area,k,idZona,idlocale,tipo,idstruttura,areadetratta,sonda,escludi,tipostru,direzione,apportosolare,schermo,verso,fattoreesposizione,gruppo,indexMaggPonteTermico11300,AreaNetta,areasingola,areasingolanetta,nelementi,MaggPonteTermico11300,GUIDGrafica,GUIDApporti,NonSostituibile,gamma,beta,boolSpecificaGamma) VALUES (" & stringaInsert
         cmd.CommandText = stringaInsert
+        Err.Clear()
         cmd.ExecuteNonQuery()
+        If Err.Number <> 0 Then Return 0
 
         ' This must run right after the DispersioniNon insert and before the Apporti inserts;
         ' otherwise it would return the id of an Apporti row.
