@@ -367,8 +367,8 @@ Partial Public Class IG
                     epsilon = (1 - Sin(alfa)) / 2
                     sopra = True
                 Case Aggetto.e_TIPOAPPORTO.MARCATO
-                    ' bb is 90 - c_1, in radians. For example, c_1 = 60 gives sin 30° / 2 = 0.25.
-                    bb = (90 - CDbl(stru.Proprietà.GliAggetti(i).c_1)) * (PI / 180)
+                    ' bb is 90 - c_2, in radians. For example, c_2 = 60 gives sin 30° / 2 = 0.25.
+                    bb = (90 - CDbl(stru.Proprietà.GliAggetti(i).c_2)) * (PI / 180)
                     epsilon = Sin(bb) / 2
                     laterale = True
                     prof = stru.Proprietà.GliAggetti(i).b_2
