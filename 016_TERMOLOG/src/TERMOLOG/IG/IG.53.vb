@@ -174,12 +174,17 @@ Namespace TERMOLOG.IG
                 dicFigliInterni = New Dictionary(Of String, List(Of Struttura))
                 dicSpostamentiParetiPerCappotto = New Dictionary(Of String, Single)
 
-                ' Only elements whose table matches strTipo are replaced. Bridge elements of other
-                ' tables are kept aside to be reconnected to moved corners.
+                ' Only elements whose table matches strTipo ("ka" counting as "ks") are replaced.
+                ' Bridge elements of other tables are kept aside to be reconnected to moved
+                ' corners, and windows of other tables are grouped by their mother wall.
                 For s = 0 To pEdificio.Livelli(liv).Strutture.Count - 1
                     st = pEdificio.Livelli(liv).Strutture(s)
                     If st.NonSostituibile OrElse st.TabellaDB Is Nothing OrElse String.IsNullOrEmpty(st.TabellaDB) Then Continue For
-                    If st.TabellaDB.ToLower <> strTipo Then
+                    If st.TabellaDB.ToLower <> strTipo AndAlso Not (strTipo = "ks" AndAlso st.TabellaDB.ToLower = "ka") Then
+                        If st.TabellaDB.ToLower = "kf" AndAlso st.GUIDMadre <> "" Then
+                            If Not dicFigliInterni.ContainsKey(st.GUIDMadre) Then dicFigliInterni.Add(st.GUIDMadre, New List(Of Struttura))
+                            dicFigliInterni(st.GUIDMadre).Add(st)
+                        End If
                         If st.IsPonte Then
                             If st.Tipo = Struttura.E_TIPO_OGGETTO_DISPERSIONI.PONTE_TERMICO Then
                                 listaStrutture_PonteTermico.Add(st)
@@ -218,15 +223,15 @@ Namespace TERMOLOG.IG
                                     'passa alla successiva
                                     Continue For
                                 End If
-                            ' An element is skipped only when every one of its groups appears in
-                            ' Estensione; a single group missing from it keeps the element.
+                            ' An element is skipped only when none of its groups appears in
+                            ' Estensione; a single group listed in it keeps the element.
                             ' Elements without a group are not filtered here.
                             Case Archivi.Certificazione.Sostituzione.E_AZIONE_INTERVENTO.GRUPPO
                                 If st.Grafica.Gruppo <> "" Then
                                     Dim listaGruppi() As String = st.Grafica.Gruppo.Split(";")
                                     Dim bAllUnChecked As Boolean = True
                                     For iGr As Integer = 0 To listaGruppi.Length - 1
-                                        If Not intervento.Estensione.Contains(listaGruppi(iGr)) Then
+                                        If intervento.Estensione.Contains(listaGruppi(iGr)) Then
                                             bAllUnChecked = False
                                             Exit For
 
