@@ -38,9 +38,12 @@ Partial Public Class IG
         Dim YUltimo2 As Single = nuovaListaPunti(nuovaListaPunti.Count - 1).Y
 
         ' CERCO ALTRI TUBI SELEZIONATI
+        Dim unitoAlmenoUno As Boolean
+        Do
+        unitoAlmenoUno = False
         For i As Integer = 0 To pImpianto.collOggetti.Count - 1
             Dim tuboRip As clClasseBase = pImpianto.collOggetti(i)
-            If Not (tuboRip.isTubo OrElse tuboRip.isAdduzione) OrElse Not tuboRip.Selezionato OrElse lngIndTuboSel = i Then Continue For
+            If Not (tuboRip.isTubo OrElse tuboRip.isAdduzione) OrElse Not tuboRip.Selezionato OrElse lngIndTuboSel = i OrElse listaTubiDaEliminare.Contains(tuboRip) Then Continue For
             If tuboRip.istanzaDisegno.Livello <> pEdificio.Livelli(Livelli_LivelloCorrente()).Nome Then Continue For
 
             Dim XNuovo As Single = tuboRip.istanzaDisegno.Punti(0).X
@@ -87,12 +90,14 @@ Partial Public Class IG
             ' Both chain ends are refreshed after every join, so the next tube is compared with
             ' the grown chain and not the original one.
             If Aggiornato Then
+                unitoAlmenoUno = True
                 XUltimo = nuovaListaPunti(0).X
                 YUltimo = nuovaListaPunti(0).Y
                 XUltimo2 = nuovaListaPunti(nuovaListaPunti.Count - 1).X
                 YUltimo2 = nuovaListaPunti(nuovaListaPunti.Count - 1).Y
             End If
         Next
+        Loop While unitoAlmenoUno
 
         If listaTubiDaEliminare.Count > 0 Then
             ' The undo snapshot is taken before any change, so one undo restores all the original
@@ -240,7 +245,7 @@ Partial Public Class IG
             If objSelection2.TipoOggetto = clClasseBase.E_TIPO_OGGETTO.Porta Then
                 Select Case objSelection1.TipoOggetto
                     Case clClasseBase.E_TIPO_OGGETTO.Punto
-                        If fine = False Then
+                        If inizio = False Then
                             pListaCLIC(0) = New PointF(objSelection1.istanzaDisegno.Porte(0).x, objSelection1.istanzaDisegno.Porte(0).y)
                             Return True
                         End If
