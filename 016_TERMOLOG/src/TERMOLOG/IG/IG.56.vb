@@ -241,7 +241,7 @@ Partial Public Class IG
                   If Percentuali(i) < minPerdita Then minPerdita = Percentuali(i)
                Next
 
-            Case clClasseBase.E_TIPO_OGGETTO.ESPANSIONE
+            Case clClasseBase.E_TIPO_OGGETTO.COLLEGA
 
                Impianti_Risultati_Riga(My.Resources.Resources.Elementi_collegati, "")
 
