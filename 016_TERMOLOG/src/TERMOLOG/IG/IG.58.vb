@@ -314,7 +314,9 @@ Partial Public Class IG
                         ' passed to Strutture.Find on the current level; the second is an index
                         ' into Grafica.Punti3D.
                         pModo3D_Entity2 = Viewport_GetPuntoControllo(New System.Drawing.Point(e.X, e.Y), False)
+                        pModo3D_Entity_Data2 = ""
                         pModo3D_Entity_Data2 = CStr(Viewport1.Entities(pModo3D_Entity2).EntityData)
+                        If pModo3D_Entity_Data2 <> "" Then
 
 
                         Dim r1() As String = pModo3D_Entity_Data.Split("|")
@@ -333,6 +335,7 @@ Partial Public Class IG
                         str1.Grafica.Punti3D(i).Y = str2.Grafica.Punti3D(k).Y
                         str1.Grafica.Punti3D(i).Z = str2.Grafica.Punti3D(k).Z
                         TRED_AggiornaSenzaCambiareInquadratura(False)
+                        End If
 
                     Else
 
@@ -372,7 +375,9 @@ Partial Public Class IG
 
 
                         pModo3D_Entity2 = Viewport_GetPuntoControllo(New System.Drawing.Point(e.X, e.Y), False)
+                        pModo3D_Entity_Data2 = ""
                         pModo3D_Entity_Data2 = CStr(Viewport1.Entities(pModo3D_Entity2).EntityData)
+                        If pModo3D_Entity_Data2 <> "" Then
 
 
                         Dim r1() As String = pModo3D_Entity_Data.Split("|")
@@ -400,6 +405,7 @@ Partial Public Class IG
 
 
                         TRED_AggiornaSenzaCambiareInquadratura(False)
+                        End If
 
                     Else
 
