@@ -16,6 +16,7 @@ Partial Public Class IG
         For Ix As Integer = 0 To pEdificio.Livelli.Count - 1
             For Ixx As Integer = 0 To pEdificio.Livelli(Ix).Strutture.Count - 1
                 StrutturaLoc = pEdificio.Livelli(Ix).Strutture(Ixx)
+                Ixe = 0
 again:
                 If StrutturaLoc.Proprietà.GliAggetti.Count = 0 Then Continue For
                 ' After a removal, the scan restarts from index 0, because RemoveAt shifts the
@@ -322,9 +323,7 @@ again:
 
             If Math.Abs(muroAltro.Grafica.Punti(1).X - xb) < 0.001 AndAlso Math.Abs(muroAltro.Grafica.Punti(1).Y - yb) < 0.001 Then
 
-                ' nLatoB keeps the count from the last "-B" check. That check may have run in the
-                ' first loop or in an earlier iteration.
-                If nLatoB = 2 Then Continue For
+                ' nLatoB counts how often the other wall's "-B" tag is already logged.
                 nLatoB = 0
                 Dim indexcoin As Integer
                 Dim indexcoin2 As Integer
@@ -336,6 +335,7 @@ again:
                 If Not indexcoin = indexcoin2 And Not indexcoin2 = -1 Then
                     nLatoB += 1
                 End If
+                If nLatoB = 2 Then Continue For
 
                 If pDizInter.Count > 0 Then
 
