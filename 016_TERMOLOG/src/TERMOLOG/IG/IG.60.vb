@@ -36,7 +36,7 @@ Partial Public Class IG
             Undo_Push(True)
         End If
 
-        Dim pareti As IEnumerable(Of TERMOLOG.Archivi.ElementiGrafici.Struttura) = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Where(Function(p) p.IsLocale And p.Grafica.Selezionata = True)
+        Dim pareti As IEnumerable(Of TERMOLOG.Archivi.ElementiGrafici.Struttura) = pEdificio.Livelli(Livelli_LivelloCorrente).Strutture.Where(Function(p) p.IsParete() AndAlso p.Grafica.Selezionata = True)
         If pareti Is Nothing OrElse pareti.Count <= 0 Then Return True
 
         Locali_GonfiaVersoEsternoPareti(Struttura, pareti)
@@ -373,7 +373,7 @@ Partial Public Class IG
             Next
         Next
         frmS.Dispose()
-        If (ReggiStorico) Then Undo_KillLast()
+        If (ReggiStorico AndAlso undoRedo) Then Undo_KillLast()
         pListaPuntiRicLocale.Clear()
         Aggiorna(False)
     End Sub
