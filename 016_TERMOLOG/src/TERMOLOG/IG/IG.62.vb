@@ -287,6 +287,7 @@ ricicla:
             frmX.ModoTrasla = True
 
             If frmX.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+                frmX.Dispose()
                 Exit Sub
             End If
             ' Option Strict Off converts the text implicitly. Text that does not convert raises an
@@ -294,6 +295,7 @@ ricicla:
             lx = frmX.txtX.Text
             ly = frmX.txtY.Text
             lz = frmX.txtZ.Text
+            frmX.Dispose()
 
 
             ' This is pushed after the dialog, so Cancel leaves the undo history unchanged.
@@ -323,11 +325,13 @@ ricicla:
         frmX.ModoTrasla = True
 
         If frmX.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            frmX.Dispose()
             Exit Sub
         End If
         lx = frmX.txtX.Text
         ly = frmX.txtY.Text
         lz = frmX.txtZ.Text
+        frmX.Dispose()
 
         pEdificio.Livelli(Livelli_LivelloCorrente()).Strutture.CreaDizionari(False)
         Dim fatto As Boolean
@@ -464,6 +468,7 @@ ricicla:
 
             Dim objImg As Image = Clipboard.GetImage
             objImg.Save(s)
+            objImg.Dispose()
             Me.Refresh()
 
             Dim dxfName As String = s
@@ -490,6 +495,7 @@ ricicla:
                     End If
                     ' This runs whether or not a file was chosen in the dialog.
                     x.EliminatTutto()
+                    x.Dispose()
                 Case Else
 
             End Select

@@ -593,7 +593,9 @@ Partial Public Class IG
                                 nomefile = nomefile.Replace("-", "_")
 
                                 nomefile = System.IO.Path.Combine(Strumenti.Programma.Folder_Progetti, nomefile & ".jpg")
-                                Clipboard.GetImage.Save(nomefile)
+                                Dim objImg As Image = Clipboard.GetImage
+                                objImg.Save(nomefile)
+                                objImg.Dispose()
 
                                 Refresh()
                                 DXF_Importa(nomefile, 1.0F, False, "")
