@@ -193,9 +193,9 @@ Partial Public Class IG
         Dim strPadre As String = ""
         'Ricerca struttura da portare sopra
         For liv = 0 To Me.pEdificio.Livelli.Count - 1
-            ' The scan starts at index 1, so the element at index 0 is never moved; only the first
+            ' The scan starts at index 0; only the first
             ' selected element is taken.
-            For iStr = 1 To Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture.Count - 1
+            For iStr = 0 To Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture.Count - 1
                 struts = Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture(iStr)
                 If struts.Grafica.Selezionata Then
                     ' Add first, then RemoveAt(iStr): the copy goes to the end, so the original is
@@ -220,7 +220,7 @@ Ripeti:
             Dim trovato As Boolean = False
             struts = Nothing
             For liv = 0 To Me.pEdificio.Livelli.Count - 1
-                For iStr = 1 To Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture.Count - 1
+                For iStr = 0 To Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture.Count - 1
                     struts = Me.pEdificio.Livelli(Me.Livelli_LivelloCorrente).Strutture(iStr)
                     ' Only direct children of the moved element follow it; their own children are
                     ' not searched.
