@@ -51,7 +51,7 @@ Partial Public Class IG
         If Not pEdificio.Livelli(Livelli_LivelloCorrente).SfondoDXF Is Nothing Then
 
             If Not pEdificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.Visibile Then
-                Return New RectangleF(minX, minY, maxX - minX, maxY - minY)
+                Return New RectangleF(0, 0, 0, 0)
             End If
 
             If Not pEdificio.Livelli(Livelli_LivelloCorrente).SfondoDXF Is Nothing AndAlso pEdificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.IsBMP Then

@@ -409,9 +409,8 @@ Public Class frmSfondo_AllineaDXFDWGvb
         Dim y1Temp As Single = Single.MaxValue
         Dim y2Temp As Single = Single.MinValue
         If Not Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF Is Nothing Then
-            ' A hidden background returns here, before the fallback below, so the caller gets the
-            ' untouched MaxValue/MinValue start values.
-            If Not Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.Visibile Then Return New RectangleF(x1Temp, y1Temp, x2Temp - x1Temp, y2Temp - y1Temp)
+            ' A hidden background gives the empty rectangle at the origin.
+            If Not Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.Visibile Then Return New RectangleF(0, 0, 0, 0)
             If Not Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF Is Nothing AndAlso Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.IsBMP Then
                 x1Temp = (Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.BMPSize.Width * -1 / 2)
                 x2Temp = (Edificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.BMPSize.Width / 2)
