@@ -163,7 +163,10 @@ Partial Public Class IG
 
                     ' An empty name after IMG_Importa leaves the sub here, before the undo point
                     ' and before any change to the level.
-                    If nomeFile = "" Then Exit Sub
+                    If nomeFile = "" Then
+                        frmImport.Dispose()
+                        Exit Sub
+                    End If
 
                     sfondoImportato.ImportaBMP(nomeFile, Scala, pFolderTemp)
 
@@ -1211,13 +1214,15 @@ Partial Public Class IG
                     Dim baricentro As WW.Math.Point2D = BaseStr.Grafica.GetPoligono(0, 0, Nothing, False, False).GetCentroid.Value
 
                     nomeSoffitto = ""
+                    Spessore_Cop = 0
                     Dim min_h As Single = Single.MaxValue
                     For iLab As Integer = 0 To etichettaSoffitto.Count - 1
                         Dim distanzaEtichettaSoffitto As Single = System.Math.Sqrt((baricentro.X - etichettaSoffitto(iLab).x) ^ 2 + (baricentro.Y - etichettaSoffitto(iLab).y) ^ 2)
                         If min_h > distanzaEtichettaSoffitto Then
                             min_h = distanzaEtichettaSoffitto
                             nomeSoffitto = etichettaSoffitto(iLab).testo
-                            If nomeSoffitto <> "" AndAlso IsNumeric(nomeSoffitto.Replace(",", ".")) Then Spessore_Cop = Val(nomeSoffitto)
+                            Spessore_Cop = 0
+                            If nomeSoffitto <> "" AndAlso IsNumeric(nomeSoffitto.Replace(",", ".")) Then Spessore_Cop = Val(nomeSoffitto.Replace(",", "."))
 
                         End If
                     Next
