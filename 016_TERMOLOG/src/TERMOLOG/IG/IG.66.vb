@@ -272,9 +272,9 @@ Partial Public Class IG
                                     conta += 1
                                 Next
                                 ' This is reached only when the KS list does not hold exactly one
-                                ' entry. A single precalculated type is then also assigned without
-                                ' a tolerance check.
-                                If conta = 1 Then
+                                ' entry. When the KS list is empty, a single precalculated type is
+                                ' assigned without a tolerance check.
+                                If conta = 1 AndAlso listaMurituttiTemp.Count = 0 Then
                                     'non esistono strutture del database con lo stesso spessore
                                     'ma esistono negative
                                     negativo = True 'La lascia in K_Z quando conosce la struttura
