@@ -313,6 +313,7 @@ Partial Public Class IG
         ' Blocks the UI thread until the downloader exits. If the start failed, prc is Nothing and
         ' this call errors silently.
         prc.WaitForExit()
+        prc.Dispose()
         prc = Nothing
         psi = Nothing
 
