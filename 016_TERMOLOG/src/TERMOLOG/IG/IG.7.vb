@@ -359,10 +359,10 @@ Partial Public Class IG
                     End If
                 Case Keys.Subtract
                     If Not (My.Computer.Keyboard.AltKeyDown) And Not (My.Computer.Keyboard.CtrlKeyDown) And Not (My.Computer.Keyboard.ShiftKeyDown) Then
-                        ' The bound is checked before subtracting 0.055, so a value just above
-                        ' 0.05 ends near zero. For example, 0.06 becomes 0.005.
+                        ' The bound is checked before subtracting 0.05, so a value just above
+                        ' 0.05 ends near zero. For example, 0.06 becomes 0.01.
                         If pImpianto.Passo > 0.05 Then
-                            pImpianto.Passo -= 0.055
+                            pImpianto.Passo -= 0.05
                         End If
                     End If
                 ' Escape also closes the showcase above, so one press can do both.
@@ -573,6 +573,7 @@ Partial Public Class IG
                                 Aggiorna(True)
                                 Zoom_StrutturaSelezionata(f2.StrutturaSelezionata)
                             End If
+                            f2.Dispose()
                         End If
 
                     Case Keys.V
@@ -622,6 +623,7 @@ Partial Public Class IG
                                         ' EliminatTutto runs whether or not a file was chosen in
                                         ' the dialog.
                                         fImporta.EliminatTutto()
+                                        fImporta.Dispose()
                                 End Select
                             ElseIf Clipboard.ContainsText Then
                                 ClipBoard_ImportaCoordinate(Clipboard.GetText)
