@@ -50,7 +50,7 @@ Partial Public Class IG
     ''' section view, and every section curve is collected for export.
     ''' </summary>
     Public Sub Esporta_DXF()
-        On Error Resume Next
+        On Error GoTo ErroreEsportazione
         Dim nome_file As String = IO.Path.Combine(Programma.Folder_Esportazioni, "test.dwg")
 
         Dim lista As New List(Of Entity)
@@ -78,6 +78,9 @@ Partial Public Class IG
         ' The viewport runs the writer as a work unit, which writes the collected section curves
         ' to nome_file.
         Viewport1.StartWork(wutDwg)
+        Exit Sub
+ErroreEsportazione:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation)
     End Sub
 #End Region
 
@@ -106,6 +109,7 @@ Partial Public Class IG
             pEdificio.GridY = frmG.TextBox2.Text
             Aggiorna(True)
         End If
+        frmG.Dispose()
     End Sub
 
 #End Region
