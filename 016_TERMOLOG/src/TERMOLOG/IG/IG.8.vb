@@ -50,7 +50,7 @@ Partial Public Class IG
 
 
         ' The flag array is sized to the current root count. An empty tree gives a zero-length
-        ' array, which skips the restore block at the end.
+        ' array, so the restore at the end expands no root.
         Dim pExpended(AdvTree1.Nodes.Count - 1) As Boolean
 
 
@@ -1014,11 +1014,11 @@ Partial Public Class IG
         End If
 
         ' Root expansion is restored by position, so the roots must be added in the same order on
-        ' every rebuild. The count suffix and the hiding of empty roots sit inside this check, so
-        ' they happen only when the tree already had roots before the rebuild.
-        If pExpended.Length > 0 Then
+        ' every rebuild. Roots beyond the saved count keep their default state, while the count
+        ' suffix and the hiding of empty roots apply to every root.
+        If AdvTree1.Nodes.Count > 0 Then
             For NN As Integer = 0 To AdvTree1.Nodes.Count - 1
-                If pExpended(NN) Then
+                If NN < pExpended.Length AndAlso pExpended(NN) Then
                     AdvTree1.Nodes(NN).Expand()
                 End If
 
