@@ -199,6 +199,7 @@ Partial Public Class IG
         Else
             Me.Modo_Cambia(E_MODO.E_SELEZIONA)
         End If
+        f.Dispose()
 
     End Sub
     Public Sub Sfondo_Sposta()
@@ -219,6 +220,7 @@ Partial Public Class IG
 
                 Me.Sfondo_SpostaDisegnoUtente(fDXF.dx, fDXF.dy, Me.Livelli_LivelloCorrente)
             End If
+            fDXF.Dispose()
         Else
             f = New frmRegistraSfondo
             f.SfondoCorrente = Me.pEdificio.Livelli.Item(Me.Livelli_LivelloCorrente).SfondoDXF
@@ -247,6 +249,7 @@ Partial Public Class IG
                 Me.Sfondo_SpostaDisegnoUtente(f.dx, f.dy, Me.Livelli_LivelloCorrente)
                 Me.Aggiorna(True)
             End If
+            f.Dispose()
         End If
     End Sub
     ''' <summary>
@@ -370,6 +373,7 @@ Partial Public Class IG
                 End With
             Next
 
+            If l = LivelloIniziale Then
             For p = 0 To Me.pEdificio.PianiDiTAglio.Count - 1
                 ' A horizontal plane is placed by its Y distance and a vertical one by its X
                 ' distance. Other plane types are left unchanged.
@@ -380,6 +384,7 @@ Partial Public Class IG
 
                 End Select
             Next
+            End If
 
             For i = 0 To Me.pEdificio.Livelli.Item(l).Bottoni.Count - 1
                 With Me.pEdificio.Livelli.Item(l).Bottoni.Item(i)
