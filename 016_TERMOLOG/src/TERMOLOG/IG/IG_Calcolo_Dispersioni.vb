@@ -24,6 +24,7 @@ Partial Public Class IG
         Dim ret As Boolean
         Dim st As New RectangleF
         Poligono = pointGrafica.GetPoligono(x, y, st, 0, 0)
+        If Poligono Is Nothing Then Return False
         Esterno = False
 
         stru.CreaGangli(_punto1, _punto2, 0.1, _stPunto1, _stPunto2)
