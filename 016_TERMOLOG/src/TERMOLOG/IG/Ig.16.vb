@@ -1089,6 +1089,7 @@ Partial Public Class IG
                     ' nothing is recorded for undo.
                     If F1.ShowDialog <> DialogResult.OK Then
                         pListaCLIC.Clear()
+                        F1.Dispose()
                         Exit Sub
                     End If
                     ' The undo state is pushed before the background is changed.
@@ -1105,6 +1106,7 @@ Partial Public Class IG
                             a = pEdificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.ChiediCopia
                             pEdificio.Livelli(Livelli_LivelloCorrente).SfondoDXF.ruota(pListaCLIC(0).X, pListaCLIC(0).Y, F1.Angolo, a, True, True)
                     End Select
+                    F1.Dispose()
                     pListaCLIC.Clear()
                     Aggiorna(True)
                 End If
