@@ -57,10 +57,9 @@ Partial Public Class IG
             P11 = New PointF(pListaCLIC(i).X, pListaCLIC(i).Y)
             newS.Grafica.Punti.Add(P11)
 
-            ' Each pass overwrites l, and the last segment is never measured. With two clicks l
-            ' stays 0.
-            If i < pListaCLIC.Count - 2 Then
-                l = Sqrt((pListaCLIC(i).X - pListaCLIC(i + 1).X) ^ 2 + (pListaCLIC(i).Y - pListaCLIC(i + 1).Y) ^ 2)
+            ' Each pass adds one segment, so l ends as the total length of the clicked polyline.
+            If i < pListaCLIC.Count - 1 Then
+                l = l + Sqrt((pListaCLIC(i).X - pListaCLIC(i + 1).X) ^ 2 + (pListaCLIC(i).Y - pListaCLIC(i + 1).Y) ^ 2)
             End If
         Next
         ' The flag is True when only two points were clicked.
@@ -383,8 +382,8 @@ Partial Public Class IG
                         Dim dy As Single
 
 
-                        If pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).LarghezzaPixel <> 0 Then lf = pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).LarghezzaPixel / D2DImpianto.BMPP_Scala / 2
-                        If pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).AltezzaPixel <> 0 Then hf = pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).AltezzaPixel / D2DImpianto.BMPP_Scala / 2
+                        If pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).LarghezzaPixel <> 0 Then lf = pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).LarghezzaPixel / D2DImpianto.BMPP_Scala / 2 Else lf = 38 / D2DImpianto.BMPP_Scala / 2
+                        If pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).AltezzaPixel <> 0 Then hf = pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).AltezzaPixel / D2DImpianto.BMPP_Scala / 2 Else hf = 38 / D2DImpianto.BMPP_Scala / 2
 
                         Dim A_bot As Polygon2D
                         A_bot = New Polygon2D()
@@ -408,7 +407,7 @@ Partial Public Class IG
 
 
                             If pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).Tipo = Bottone.ETIPO_BOTTONE.FINESTRINO Then
-                                Aggiungi_Involucro_Finestra(X4, Y4, CType(guid, Single), dx, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).Dimensione / 100, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).idDB, False, True, True)
+                                Aggiungi_Involucro_Finestra(X4, Y4, dx, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).Dimensione / 100, guid, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).idDB, False, True, True)
                             Else
                                 Aggiungi_Involucro_Porta(X4, Y4, guid, dx, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).B, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).Dimensione, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).Altezza, pEdificio.Livelli(Livelli_LivelloCorrente).Bottoni(i).idDB, False, True, True)
                             End If
