@@ -34,7 +34,7 @@ Namespace TERMOLOG.IG.XCad
             If nomocut < 300 Then pColGr = New Pen(colG, 1.0!)
 
             Dim pColB As New Pen(colB)
-            If nomocut < 300 Then pColGr = New Pen(colB, 1.0!)
+            If nomocut < 300 Then pColB = New Pen(colB, 1.0!)
 
             Dim dS As New DesignPattern(pColGrS, DesignPattern.GetDefaultPenSel, Grafica.Linea, Grafica.BrushInterno, DesignPattern.GetDefaultBrushSel, Grafica.BrushInterno)
             Dim dp As New DesignPattern(pColGr, Pens.White, Pens.White, Brushes.White, Brushes.White, Brushes.White)
