@@ -120,7 +120,7 @@ Public Class ctrAdduzione
         MostraPassi()
         ' The stored pitch is applied after MostraPassi, and it overrides the first-item selection
         ' that MostraPassi makes.
-        cmbPassoAdduzione.Text = Oggetto.Passo.ToString("N0")
+        cmbPassoAdduzione.Text = Oggetto.Passo.ToString()
         Me.Refresh()
         pEsci = False
     End Sub
@@ -262,7 +262,7 @@ Public Class ctrAdduzione
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.INT_ALIS)
+        lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.ADDUZIONE)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

@@ -121,7 +121,7 @@ Public Class ctrPannello
     ''' Carica la lista degli oggetti disponibili in secondo piano
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
-        lista.CaricaOggettiDisponibili(TERMOLOG.Archivi.clClasseBase.E_TIPO_OGGETTO.enuPannello)
+        lista.CaricaOggettiDisponibili(TERMOLOG.Archivi.clClasseBase.E_TIPO_OGGETTO.PANNELLO)
     End Sub
 
     ''' <summary>
@@ -149,7 +149,7 @@ Public Class ctrPannello
     Private Sub Button2_LinkClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         RaiseEvent ViewElementoArchivio(Me, New EventArgsImpianti(0, 9))
         lista.Clear()
-        lista.CaricaOggettiDisponibili(TERMOLOG.Archivi.clClasseBase.E_TIPO_OGGETTO.enuPannello)
+        lista.CaricaOggettiDisponibili(TERMOLOG.Archivi.clClasseBase.E_TIPO_OGGETTO.PANNELLO)
         MostraElementi()
         ' IdIniettato is set by the ViewElementoArchivio handler. Only a value above 0 selects
         ' that catalogue item and copies its data.

@@ -35,7 +35,7 @@ Public Class ctrT
     End Sub
     Sub New_Load()
         Dim lista As New clListaOggettiDisponibili
-        lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.TUBAZIONI_ADDUZIONE)
+        lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.T)
         ctrAdduzione.AggiornaElenco(lista, cmbElementoArchivio, True)
 
         Mostra()

@@ -42,7 +42,7 @@ Public Class ctrValvola
     ''' </summary>
     Public Sub New_Load()
         Dim lista As New clListaOggettiDisponibili
-        lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.Tubo_sanitario_ricircolo)
+        lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.VALVOLA)
         ctrAdduzione.AggiornaElenco(lista, cmbElementoArchivio, True)
         Mostra()
 
