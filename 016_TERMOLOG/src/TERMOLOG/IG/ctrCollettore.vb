@@ -197,6 +197,9 @@ Public Class ctrCollettore
     ''' </summary>
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.Enabled = True
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         MostraElementi()
         Mostra()
         If Me.ctrGrafica Is Nothing Then
