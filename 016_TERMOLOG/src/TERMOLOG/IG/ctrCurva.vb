@@ -90,6 +90,7 @@ Public Class ctrCurva
             Oggetto.MetodoDiCalcolo = mElemento.MetodoDiCalcolo
             Oggetto.kv001 = mElemento.kv001
             Oggetto.Descrizione = mElemento.Descrizione
+            txtDescrizione.Text = Oggetto.Descrizione
             pEsci = False
         End If
     End Sub
@@ -111,6 +112,7 @@ Public Class ctrCurva
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' The handler runs synchronously and may set IdIniettato to the new entry's id. A positive
         ' value is then adopted and its data copied.
+        IdIniettato = 0
         RaiseEvent ViewElementoArchivio(Me, New Strumenti.EventArgsImpianti(0, Strumenti.EventArgsImpianti.eTipoEventoImpianti.eCreaNuovoElementoArchivio))
         If IdIniettato > 0 Then Oggetto.idDB = IdIniettato
         ctrAdduzione.MostraElemento(Me.Oggetto.idDB, Me.cmbElementoArchivio)
