@@ -32,7 +32,7 @@ Public Class ctrGraficaImpianti
                 ' Every pipe of the panel gets the same colour.
                 CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi(h).Colore = ColorDialog1.Color
             Next
-            Button5.BackColor = ColorDialog1.Color
+            btnColoreTubo.BackColor = ColorDialog1.Color
             RaiseEvent Aggiorna(Me, New System.EventArgs)
         End If
     End Sub
@@ -193,11 +193,13 @@ uscita:
         If TypeOf oggetto Is TERMOLOG.Archivi.clPannello Then
             If CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi.Count > 0 Then
                 ColorDialog1.Color = (CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi(0).Colore)
+                btnColoreTubo.BackColor = ColorDialog1.Color
                 ' With no pipes the fields fall back to black and 1, because txtSTubo cannot go
                 ' below 1.
                 txtSTubo.Value = CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi(0).Spessore
             Else
                 ColorDialog1.Color = Color.Black
+                btnColoreTubo.BackColor = Color.Black
                 txtSTubo.Value = 1
             End If
             PanelSerpentina.Visible = True
@@ -235,11 +237,11 @@ uscita:
         oggetto.istanzadisegno.coloretesto = Button6.BackColor
         oggetto.istanzaDisegno.bloccato = chkBloccato.Checked
         oggetto.istanzaDisegno.tubispline = chkTuboCurve.Checked
-        ' Every coil pipe gets the colour the dialog holds now and the same thickness, so pipes
+        ' Every coil pipe gets the colour shown on the pipe colour button and the same thickness, so pipes
         ' edited one by one elsewhere are made uniform again.
         If TypeOf oggetto Is TERMOLOG.Archivi.clPannello Then
             For h = 0 To CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi.Count - 1
-                CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi(h).Colore = ColorDialog1.Color
+                CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi(h).Colore = btnColoreTubo.BackColor
                 CType(oggetto, TERMOLOG.Archivi.clPannello).Tubi(h).Spessore = txtSTubo.Value
             Next
         End If
