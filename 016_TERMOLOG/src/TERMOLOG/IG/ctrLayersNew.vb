@@ -186,13 +186,13 @@ Partial Public Class ctrLayersNew
                 'Imposto le riga del grigliato
                 gridLayers(riga, e.ColIndex).CellValue = myVal
                 'devo mascherare le checkbox non editabili
-                gridLayers(e.RowIndex, 3).Enabled = gridLayers(riga, 2).CellValue
-                gridLayers(e.RowIndex, 4).Enabled = gridLayers(riga, 2).CellValue
-                gridLayers(e.RowIndex, 5).Enabled = gridLayers(riga, 2).CellValue
+                gridLayers(riga, 3).Enabled = gridLayers(riga, 2).CellValue
+                gridLayers(riga, 4).Enabled = gridLayers(riga, 2).CellValue
+                gridLayers(riga, 5).Enabled = gridLayers(riga, 2).CellValue
             Next
 
             Dim squalificatore As LayerDXF
-            For riga As Integer = 1 To gridLayers.RowCount
+            For riga As Integer = 0 To edificio.Layers.Count - 1
                 squalificatore = edificio.Layers.Item(riga)
 
                 Select Case e.ColIndex
