@@ -138,7 +138,7 @@ Public Class ctrLivelli
         ' Checks set by code (New_Load, AggiornaIconaLivelloCorrente) are ignored. Otherwise
         ' rebuilding the list would rewrite DisegnaInBackGround and notify the host.
         If e.Action = DevComponents.AdvTree.eTreeAction.Code Then Exit Sub
-        pLiv = e.Cell.Tag
+        pLiv = e.Cell.Parent.Tag
         If pLiv = -1 Then Exit Sub
         ' The current floor is always drawn, so the user cannot uncheck it.
         If pLiv = Livelli_LivelloCorrente Then
@@ -150,7 +150,7 @@ Public Class ctrLivelli
         On Error Resume Next
         Dim pLiv As Integer
         If e.Action = DevComponents.AdvTree.eTreeAction.Code Then Exit Sub
-        pLiv = e.Cell.Tag
+        pLiv = e.Cell.Parent.Tag
         If pLiv = -1 Then Exit Sub
         ' The checkbox maps to DisegnaInBackGround through the node's Tag, which is the floor's
         ' index in Livelli.
@@ -638,6 +638,7 @@ Public Class ctrLivelli
             RaiseEvent Aggiorna(Me, New EventArgs)
             RaiseEvent CambiaLivello(Me, New EventoLivello(ClGlobal.edificio.Livelli.IndexOf(nLiv)))
         End If
+        frmLivNuovo.Dispose()
     End Sub
 
 
@@ -683,6 +684,7 @@ Public Class ctrLivelli
             RaiseEvent Aggiorna(Me, New EventArgs)
             RaiseEvent CambiaLivello(Me, New EventoLivello(ClGlobal.edificio.Livelli.IndexOf(nLiv)))
         End If
+        frmLivNuovo.Dispose()
 
     End Sub
 
@@ -719,6 +721,7 @@ Public Class ctrLivelli
             New_Load()
             RaiseEvent Aggiorna(Me, New EventArgs)
         End If
+        frmLivNuovo.Dispose()
     End Sub
 
     Private Sub Edificio_CambiaLivello()
