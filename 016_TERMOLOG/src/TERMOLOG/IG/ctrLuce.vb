@@ -92,10 +92,10 @@ Public Class ctrLuce
         cmbTipo.SelectedIndex = CInt(Luce.Type)
 
 
-        txtOx.Text = (CType(Luce.Position, Point2D)).X.ToString("N2")
-        txtOy.Text = (CType(Luce.Position, Point2D)).Y.ToString("N2")
+        txtOx.Text = (CType(Luce.Position, Point2D)).X.ToString()
+        txtOy.Text = (CType(Luce.Position, Point2D)).Y.ToString()
 
-        txtOz.Text = (CType(Luce.Position, Point3D)).Z.ToString("N2")
+        txtOz.Text = (CType(Luce.Position, Point3D)).Z.ToString()
 
 
         txtVx.Text = (CType(Luce.Direction, Vector3D)).X
