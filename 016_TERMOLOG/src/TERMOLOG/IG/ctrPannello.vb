@@ -833,6 +833,7 @@ End Sub
         _punto = New PointF(oggetto.istanzaDisegno.PuntiPannello(1).X, oggetto.istanzaDisegno.PuntiPannello(1).Y)
         oggetto.istanzaDisegno.PuntiPannello.RemoveAt(0)
         oggetto.istanzaDisegno.PuntiPannello.Add(_punto)
+        oggetto.Tubi.Clear()
         If oggetto.WizardTipo = clPannello.E_TIPO_PANNELLO.SPIRALE Then
             oggetto.CreaSpirale(oggetto.istanzaDisegno.getPoligonoPannello, oggetto.WizardPasso, oggetto.WizardPadding)
         Else
@@ -849,6 +850,7 @@ End Sub
         On Error Resume Next
         RaiseEvent Undo(Me, New EventArgs)
         oggetto.istanzaDisegno.PuntiPannello.Reverse()
+        oggetto.Tubi.Clear()
         If oggetto.WizardTipo = clPannello.E_TIPO_PANNELLO.SPIRALE Then
             oggetto.CreaSpirale(oggetto.istanzaDisegno.getPoligonoPannello, oggetto.WizardPasso, oggetto.WizardPadding)
         Else
