@@ -134,7 +134,7 @@ Namespace TERMOLOG.IG
 
                 txtHp.Text = Struttura.HSotto.ToString("N2")
                 txtHP2.Text = Struttura.HSotto2.ToString("N2")
-                If Struttura.IsLocale Then
+                If Struttura.IsLocale Or Struttura.IsLocaleNon Then
 
                     cmbZonaLocale.SelectedIndex = -1
                     For i = 1 To ClGlobal.prog.IstanzaProprieta.gb_numZone
@@ -154,9 +154,9 @@ Namespace TERMOLOG.IG
 
                 End If
 
-                ' The start-height option is shown as on whenever HSotto is non-zero. Saving with
-                ' it off writes zero to both HSotto and HSotto2.
-                chkAltezzaPartenza.Checked = Struttura.HSotto <> 0
+                ' The start-height option is shown as on whenever HSotto or HSotto2 is non-zero.
+                ' Saving with it off writes zero to both HSotto and HSotto2.
+                chkAltezzaPartenza.Checked = Struttura.HSotto <> 0 Or Struttura.HSotto2 <> 0
 
                 ' Without an imposed value, the field shows the measured size. Walls and bridges
                 ' use the distance between the first two points, e.g. (0,0) to (3,4) gives 5.00.
@@ -223,6 +223,8 @@ Namespace TERMOLOG.IG
 
 
                 Reset()
+                ResumeLayout()
+                Exit Sub
             End If
 
             cmbAllineaCodice.Visible = Struttura.IsParete
