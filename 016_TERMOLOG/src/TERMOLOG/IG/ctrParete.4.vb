@@ -165,6 +165,7 @@ Partial Public Class ctrParete
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
 
+        If cmbStruttura.SelectedItem Is Nothing Then Exit Sub
         Dim idFinestra As Integer = CType(cmbStruttura.SelectedItem, TERMOLOG.Strumenti.clElementoComboOpaca).ID
         Dim larghezza As Single = CSng(txtLfin.Value)
         Dim Altezza As Single = CSng(txtHfin.Value)
@@ -193,6 +194,7 @@ Partial Public Class ctrParete
                 f.Calcolo_Completo()
                 f.SistemaGeometriaStruttureAssociate()
                 f.writeOnDB(ClGlobal.File_DB, False, False, False, Nothing)
+                If f.Id = 0 Then Exit Sub
 
                 ' The project lists must be reloaded before refilling the combo, otherwise the new
                 ' type would not be among its items.
