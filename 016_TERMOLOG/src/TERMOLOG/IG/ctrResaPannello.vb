@@ -44,7 +44,7 @@ Public Class ctrResaPannello
         Dim AreaInf As Double
         Dim Qg_add As Double
 
-        ' Spacings are read from Pannello as it stands before the loop below reassigns it. UBound
+        ' Spacings are read from the Pannello the caller set. UBound
         ' gives the last index, so a list of 5 entries gives 4.
         Dim myVars() As String = Split(Pannello.Passi, ";")
         Dim numPassi As Integer = UBound(myVars)
@@ -57,20 +57,20 @@ Public Class ctrResaPannello
 
         For i As Int16 = 0 To ClGlobal.impi.collOggetti.Count - 1
             If ClGlobal.impi.collOggetti(i).isPannello Then
-                ' After the loop Pannello holds the last panel found. With no panel, it keeps the
-                ' value the caller set.
-                Pannello = ClGlobal.impi.collOggetti(i)
-                Dim maggiorazione As Double = Pannello.Maggiorazione / 100
-                Dim percento As Double = Pannello.Percentuale / 100
-                Dim Loc As clLocaleImpianti = ClGlobal.impi.collLocali.Find(Pannello.GUID_Locale)
+                ' Each panel is updated through a local variable, so Pannello keeps the value the
+                ' caller set.
+                Dim pan As clPannello = ClGlobal.impi.collOggetti(i)
+                Dim maggiorazione As Double = pan.Maggiorazione / 100
+                Dim percento As Double = pan.Percentuale / 100
+                Dim Loc As clLocaleImpianti = ClGlobal.impi.collLocali.Find(pan.GUID_Locale)
                 WattFiltroMaggior = 0
                 ' Room heat is scaled by the surcharge and the panel's share. For example, 1000 W
                 ' with Maggiorazione 10 and Percentuale 50 gives 1000 × 1.1 × 0.5 = 550 W.
-                Pannello.Watt = clCalcoliImpianto.daLocaleAWatt(Loc, WattFiltroMaggior) * (1 + maggiorazione) * percento
+                pan.Watt = clCalcoliImpianto.daLocaleAWatt(Loc, WattFiltroMaggior) * (1 + maggiorazione) * percento
                 ' Reads WattFiltroMaggior after the call above, so keep this line after it.
-                Pannello.WattVentilazione = WattFiltroMaggior * ((1 + maggiorazione) * percento)
-                Pannello.istanzaDisegno.DeltaTemp = ClGlobal.impi.DeltaT
-                Pannello.istanzaDisegno.Tf = ClGlobal.impi.TMandata
+                pan.WattVentilazione = WattFiltroMaggior * ((1 + maggiorazione) * percento)
+                pan.istanzaDisegno.DeltaTemp = ClGlobal.impi.DeltaT
+                pan.istanzaDisegno.Tf = ClGlobal.impi.TMandata
             End If
         Next
 
@@ -152,8 +152,8 @@ Public Class ctrResaPannello
 
             If myVars(i) = 0 Then Continue For
 
-            xPasso_max = Math.Max(xPasso_max, Val(myVars(i)))
-            xPasso_min = Math.Min(xPasso_min, Val(myVars(i)))
+            xPasso_max = Math.Max(xPasso_max, Val(Replace(myVars(i), ",", ".")))
+            xPasso_min = Math.Min(xPasso_min, Val(Replace(myVars(i), ",", ".")))
 
             ' Val reads only a dot as the decimal separator. For example, "7,5" becomes 7.5 here.
             Pannello.PassoDiCalcolo = Val(Replace(myVars(i), ",", "."))
@@ -166,7 +166,7 @@ Public Class ctrResaPannello
 
                 qg = Math.Round(qg, 0)
 
-                prova.Points.AddXY(Val(myVars(i)), qg)
+                prova.Points.AddXY(Val(Replace(myVars(i), ",", ".")), qg)
                 prova.Points(prova.Points.Count - 1).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
                 prova.Points(prova.Points.Count - 1).MarkerBorderWidth = 4
                 prova.Points(prova.Points.Count - 1).MarkerColor = Color.White
@@ -177,8 +177,8 @@ Public Class ctrResaPannello
                     ' We add a line the the chart 
 
                     Dim qgAdd_VerticalLine As New VerticalLineAnnotation()
-                    qgAdd_VerticalLine.X = Val(myVars(i))
-                    qgAdd_VerticalLine.Y = Val(myVars(i))
+                    qgAdd_VerticalLine.X = Val(Replace(myVars(i), ",", "."))
+                    qgAdd_VerticalLine.Y = Val(Replace(myVars(i), ",", "."))
                     qgAdd_VerticalLine.IsInfinitive = True
                     qgAdd_VerticalLine.AxisX = Chart1.ChartAreas(0).AxisX
                     qgAdd_VerticalLine.AxisY = Chart1.ChartAreas(0).AxisY
