@@ -104,6 +104,7 @@ Public Class ctrRubinetto
             Oggetto.kv001 = pOggetto.kv001
             ' aggiorno anche alcuni parametri comuni
             Oggetto.Descrizione = pOggetto.Descrizione
+            txtDescrizione.Text = Oggetto.Descrizione
 
             pEsci = False
         End If
