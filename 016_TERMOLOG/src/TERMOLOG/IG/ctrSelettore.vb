@@ -222,7 +222,7 @@ Public Class ctrSelettore
 
                             ctrSelPor.Dock = DockStyle.Fill
                             PanelMain.Controls.Add(ctrSelPor)
-                            ctrSelPor.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Chiusura_Verticale
+                            ctrSelPor.tipoStruttura = Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.Divisorio_Verticale
                             ctrSelPor.tipoOpaca = Archivi.clProprietaProgetto.E_TIPO_OPACA.Contro_Terra
                             ctrSelPor.tipoPrecalcolata = Archivi.clProprietaProgetto.E_TIPO_PRECALCOLATA.Contro_Terra
                             ctrSelPor.Preferite = TERMOLOG.Strumenti.Programma.opzioniGenerali.IG.Selettore_Preferiti_Por
