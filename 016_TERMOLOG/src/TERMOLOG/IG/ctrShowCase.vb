@@ -158,6 +158,23 @@ Public Class ctrShowCase
     Private Sub Registra()
 
     End Sub
+    Private Sub SvuotaPannello()
+        Dim vecchi As Control() = FlowLayoutPanel1.Controls.Cast(Of Control)().ToArray()
+        FlowLayoutPanel1.Controls.Clear()
+        For Each c As Control In vecchi
+            Dim pbs As New List(Of PictureBox)(c.Controls.OfType(Of PictureBox)())
+            If TypeOf c Is PictureBox Then pbs.Add(DirectCast(c, PictureBox))
+            For Each pb As PictureBox In pbs
+                ToolTip1.SetToolTip(pb, Nothing)
+                If pb.Image IsNot Nothing Then
+                    Dim img As Image = pb.Image
+                    pb.Image = Nothing
+                    img.Dispose()
+                End If
+            Next
+            c.Dispose()
+        Next
+    End Sub
     Public Sub Livelli_ShowCase()
         On Error Resume Next
 
@@ -167,7 +184,7 @@ Public Class ctrShowCase
         Me.Cursor = Cursors.WaitCursor
 
 
-        FlowLayoutPanel1.Controls.Clear()
+        SvuotaPannello()
         Application.DoEvents()
 
         ' Zoom_Tutto below changes the view origin and scale for each level, so they are saved
@@ -242,7 +259,7 @@ Public Class ctrShowCase
         Me.Cursor = Cursors.WaitCursor
 
 
-        FlowLayoutPanel1.Controls.Clear()
+        SvuotaPannello()
         Application.DoEvents()
 
 
