@@ -102,11 +102,14 @@ Public Class ctrStileStruttura
     End Sub
 
     Private Sub ButtonX1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX1.Click
-        On Error Resume Next
-        ' Write the panel values to the element first, so the saved default matches what is shown.
-        Registra()
-        dove.SalvaDefault()
-        MsgBox(My.Resources.Combinazione_salvata, MsgBoxStyle.Information, My.Resources.Attenzione)
+        Try
+            ' Write the panel values to the element first, so the saved default matches what is shown.
+            Registra()
+            dove.SalvaDefault()
+            MsgBox(My.Resources.Combinazione_salvata, MsgBoxStyle.Information, My.Resources.Attenzione)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Attenzione)
+        End Try
     End Sub
 End Class
 End Namespace
