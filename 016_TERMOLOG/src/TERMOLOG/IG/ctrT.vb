@@ -91,6 +91,7 @@ Public Class ctrT
             Me.Oggetto.Diametro = elemento.Diametro
             Me.Oggetto.MetodoDiCalcolo = elemento.MetodoDiCalcolo
             Me.Oggetto.Descrizione = elemento.Descrizione
+            txtDescrizione.Text = Me.Oggetto.Descrizione
             pEsci = False
         End If
 
