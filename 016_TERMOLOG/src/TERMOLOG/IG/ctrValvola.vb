@@ -112,6 +112,7 @@ Public Class ctrValvola
             Me.Oggetto.MetodoDiCalcolo = elemento.MetodoDiCalcolo
             Me.Oggetto.kv001 = elemento.kv001
             Me.Oggetto.Descrizione = elemento.Descrizione
+            txtDescrizione.Text = Me.Oggetto.Descrizione
             pEsci = False
         End If
     End Sub
