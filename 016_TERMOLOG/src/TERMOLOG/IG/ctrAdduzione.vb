@@ -262,6 +262,7 @@ Public Class ctrAdduzione
     End Sub
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        lista.Clear()
         lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.ADDUZIONE)
     End Sub
 

@@ -107,6 +107,7 @@ Public Class ctrGeneratore
     End Sub
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         ' Runs off the UI thread, so it only fills pLista and touches no control.
+        pLista.Clear()
         pLista.CaricaOggettiDisponibili(E_TIPO_OGGETTO.GENERATORE)
     End Sub
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted

@@ -121,6 +121,7 @@ Public Class ctrPannello
     ''' Carica la lista degli oggetti disponibili in secondo piano
     ''' </summary>
     Private Sub BackgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        lista.Clear()
         lista.CaricaOggettiDisponibili(TERMOLOG.Archivi.clClasseBase.E_TIPO_OGGETTO.PANNELLO)
     End Sub
 

@@ -221,10 +221,12 @@ Public Class ctrVentilconvettore
 
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        lista.Clear()
         lista.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.ventilconvettore)
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        If e.Error IsNot Nothing Then MessageBox.Show(e.Error.Message)
         MostraElementi()
         Mostra()
         ' The preview is created once and reused on later loads, docked above the panel.
