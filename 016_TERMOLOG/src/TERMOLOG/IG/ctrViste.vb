@@ -119,7 +119,7 @@ Public Class ctrViste
                         Case PianoDiSezione.E_TIPO_SEZIONE.SP_XYcost : TrackBar1.Maximum = MaxX * 100 + 10 : TrackBar1.Minimum = MinX * 100
                         ' For ALT_Zcost the range is symmetric about zero, from −Maximum to
                         ' +Maximum.
-                        Case PianoDiSezione.E_TIPO_SEZIONE.ALT_Zcost : TrackBar1.Maximum = System.Math.Sqrt(System.Math.Pow(MaxX, 2) + System.Math.Pow(MinY, 2)) * 100 + 10 : TrackBar1.Minimum = -TrackBar1.Maximum
+                        Case PianoDiSezione.E_TIPO_SEZIONE.ALT_Zcost : TrackBar1.Maximum = System.Math.Sqrt(System.Math.Pow(MaxX, 2) + System.Math.Pow(MaxY, 2)) * 100 + 10 : TrackBar1.Minimum = -TrackBar1.Maximum
                     End Select
 
                     ' Blocks TrackBar1_ValueChanged while the range and value are changed, so no
@@ -409,6 +409,7 @@ Public Class ctrViste
         Dim piani As New List(Of PianoDiSezione)
         Dim i As Integer
         For Each n As Node In AdvTree1.SelectedNodes
+            If Not n.Name.StartsWith("S|") Then Continue For
             i = CInt(n.Tag)
 
             piani.Add(edificio.PianiDiTAglio(i))
@@ -594,7 +595,9 @@ Public Class ctrViste
             [cAll].Carica(pathAll)
             Dim f As New Archivi.frmAllegato(folderTemp, "", "")
             ' Expects an attachment whose Immagine equals the node's file path.
-            f.Allegato = [cAll].FindAll(Function(p) p.Immagine = nome)(0)
+            Dim ad As Archivi.Allegati.clAllegato = [cAll].Find(Function(p) p.Immagine = nome)
+            If ad Is Nothing Then Exit Sub
+            f.Allegato = ad
             If f.ShowDialog <> DialogResult.OK Then Exit Sub
             ' The collection is saved only when the dialog returns OK.
             [cAll].Salva(pathAll)
@@ -620,8 +623,9 @@ Public Class ctrViste
             Dim nome As String
             Dim ad As Archivi.Allegati.clAllegato
             For Each n As Node In AdvTree1.SelectedNodes
+                If Not n.Name.StartsWith("F|") Then Continue For
                 nome = n.Tag
-                ' The image file is deleted for every selected node, even when no attachment
+                ' The image file is deleted for every selected photo, even when no attachment
                 ' record matches it. The XML is rewritten only when at least one record was found.
                 If IO.File.Exists(nome) Then IO.File.Delete(nome)
                 ad = Nothing
@@ -652,6 +656,7 @@ Public Class ctrViste
         Dim v As New List(Of Vista)
         Dim i As Integer
         For Each n As Node In AdvTree1.SelectedNodes
+            If Not n.Name.StartsWith("V|") Then Continue For
             i = CInt(n.Tag)
             v.Add(edificio.Viste(i))
         Next
