@@ -278,11 +278,11 @@ PanelColore1.Click, PanelColore2.Click, PanelColore3.Click, PanelColore4.Click, 
 
             If OttimizzaPerImpianti Then
                 Panel2.Controls(0).Text = My.Resources.Colori_utente
-                Panel2.Controls(1).Tag = 0
+                Panel2.Controls(0).Tag = 0
                 Panel2.Controls(1).Text = My.Resources.Colori_logici
-                Panel2.Controls(2).Tag = 1
+                Panel2.Controls(1).Tag = 1
                 Panel2.Controls(2).Text = "Wireframe"
-                Panel2.Controls(3).Tag = 2
+                Panel2.Controls(2).Tag = 2
                 AddHandler DirectCast(Panel2.Controls(0), DevComponents.DotNetBar.Controls.CheckBoxX).CheckedChanged, AddressOf CheckBoxItem1_CheckedChanged
                 AddHandler DirectCast(Panel2.Controls(1), DevComponents.DotNetBar.Controls.CheckBoxX).CheckedChanged, AddressOf CheckBoxItem1_CheckedChanged
                 AddHandler DirectCast(Panel2.Controls(2), DevComponents.DotNetBar.Controls.CheckBoxX).CheckedChanged, AddressOf CheckBoxItem1_CheckedChanged
