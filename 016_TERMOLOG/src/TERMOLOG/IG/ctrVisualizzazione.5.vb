@@ -104,7 +104,7 @@ Partial Public Class ctrVisualizzazione
                 pViewportig.Light5.Color = ClGlobal.edificio.Luci(4).Colore
 
                 Dim sfera As New Joint(x, Y, Z, Raggio / 30, 4)
-                sfera.ColorMethod = colorMethodType.byLayer
+                sfera.ColorMethod = colorMethodType.byEntity
                 sfera.Color = Color.Yellow
 
 
