@@ -72,11 +72,11 @@ Partial Public Class ctrDispersioni
         dialogo.Label2.Visible = False
         dialogo.Label4.Visible = False
 
-        ' Any brush that is not a SolidBrush is read as a HatchBrush. For a solid fill, Shingle is
-        ' set only so the dialog has a hatch style ready.
+        ' Any brush that is not a SolidBrush is read as a HatchBrush. For a solid fill, style 53 is
+        ' the colour control's solid marker, which the dialog reads on Load.
         If TypeOf Ig1.StrutturaCorrente.Grafica.BrushInterno Is System.Drawing.SolidBrush Then
             dialogo.ColoreFill = DirectCast(Ig1.StrutturaCorrente.Grafica.BrushInterno, SolidBrush).Color
-            dialogo.TipoFill = Drawing2D.HatchStyle.Shingle
+            dialogo.TipoFill = CType(53, Drawing2D.HatchStyle)
             dialogo.CtrColore1.Solido = True
         Else
             dialogo.ColoreFill = DirectCast(Ig1.StrutturaCorrente.Grafica.BrushInterno, Drawing2D.HatchBrush).ForegroundColor

@@ -103,8 +103,13 @@ Public Class frmAggetto
       txtSpessore.Focus()
       Return False
     End If
+    If txtDeltaY.Visible AndAlso Not IsNumeric(txtDeltaY.Text) Then
+      MsgBox("Specifica una distanza valida", MsgBoxStyle.Information, My.Resources.Attenzione)
+      txtDeltaY.Focus()
+      Return False
+    End If
     Struttura.Spessore = CSng(txtSpessore.Text)
-    ' A non-numeric distance skips this assignment and Altezza keeps its old value. When the field
+    ' A non-numeric distance is rejected above while the field is shown. When the field
     ' is hidden it still holds the loaded Altezza and is written back unchanged.
     Struttura.Altezza = CSng(txtDeltaY.Text)
     Struttura.Note = txtNote.Text
@@ -139,9 +144,9 @@ Public Class frmAggetto
     lblDistanza.Visible = sar
     txtDeltaY.Visible = sar
     If sar Then
-      pctAnteprima.Image = Archivi.My.Resources.Resources.aggetti_orizzontali
-    Else
       pctAnteprima.Image = Archivi.My.Resources.Resources.aggetti_verticali
+    Else
+      pctAnteprima.Image = Archivi.My.Resources.Resources.aggetti_orizzontali
     End If
     cmbAllinea.SelectedIndex = CInt(Struttura.Allineamento)
     txtSpessore.Text = CStr(Struttura.Spessore)
@@ -152,7 +157,7 @@ Public Class frmAggetto
     ' and TipoFill keep their previous values.
     If TypeOf Struttura.Grafica.BrushInterno Is SolidBrush Then
       ColoreFill = DirectCast(Struttura.Grafica.BrushInterno, SolidBrush).Color
-      TipoFill = HatchStyle.Shingle
+      TipoFill = CType(53, HatchStyle)
     Else
       ColoreFill = DirectCast(Struttura.Grafica.BrushInterno, HatchBrush).ForegroundColor
       TipoFill = DirectCast(Struttura.Grafica.BrushInterno, HatchBrush).HatchStyle
