@@ -222,6 +222,7 @@ Public Class frmAnteprima
             If frm.BassoSX Then dSq.TestoSottoSinistra = My.Resources.Committente & Archivi.clImpianto2.Intestazione_COMPLETA_Persona(pImpianto, pImpianto.Id_Comm) & My.Resources._Proprietà & Archivi.clImpianto2.Intestazione_COMPLETA_Persona(pImpianto, pImpianto.Id_Prop) Else dSq.TestoSottoSinistra = frm.BassoSX_Testo
             If frm.BassoCEN Then dSq.TestoSottoCentro = "" Else dSq.TestoSottoCentro = frm.BassoCEN_Testo
             If frm.BassoDX Then dSq.TestoSottoDestra = "" Else dSq.TestoSottoDestra = frm.BassoDX_Testo
+            frm.Dispose()
         Else
             Dim frm As New frmIntestazioniStampe(pfolderTemp, "", pSquadratura, cmbScala.Text, pEdificio.Committente.ToString, pEdificio.Proprietà.ToString, pEdificio.Descrizione, pEdificio.Progettista.ToString)
             If frm.AltoSX Then dSq.TestoSinistra = My.Resources.Progettista & pEdificio.Progettista.ToString Else dSq.TestoSinistra = frm.AltoSX_Testo
@@ -230,6 +231,7 @@ Public Class frmAnteprima
             If frm.BassoSX Then dSq.TestoSottoSinistra = My.Resources.Committente & pEdificio.Committente.ToString & My.Resources._Proprietà & pEdificio.Proprietà.ToString Else dSq.TestoSottoSinistra = frm.BassoSX_Testo
             If frm.BassoCEN Then dSq.TestoSottoCentro = "" Else dSq.TestoSottoCentro = frm.BassoCEN_Testo
             If frm.BassoDX Then dSq.TestoSottoDestra = "" Else dSq.TestoSottoDestra = frm.BassoDX_Testo
+            frm.Dispose()
 
         End If
 
@@ -434,9 +436,9 @@ Public Class frmAnteprima
 
         If LMax <> 0 Then
             If FoglioOrizzontale Then
-                ' PaperSize.Width is in hundredths of an inch, so 0.0254 * Width is the paper
-                ' width in cm. Example: LMax 10 on A4 (827) gives 1000 / 21.0, about 47.6.
-                cmbScala.Text = LMax * 100 / (0.0254 * PageSetupDialog1.PageSettings.PaperSize.Width)
+                ' PaperSize.Height is in hundredths of an inch, so 0.0254 * Height is the paper
+                ' length in cm. Example: LMax 10 on A4 (1169) gives 1000 / 29.7, about 33.7.
+                cmbScala.Text = LMax * 100 / (0.0254 * PageSetupDialog1.PageSettings.PaperSize.Height)
             Else
                 cmbScala.Text = LMax * 100 / (0.0254 * PageSetupDialog1.PageSettings.PaperSize.Width)
             End If
@@ -774,6 +776,7 @@ Public Class frmAnteprima
                 PrintPreviewControl1.InvalidatePreview()
                 Me.Aggiorna()
             End If
+            frm.Dispose()
         Else
 
             Dim frm As New frmIntestazioniStampe(pfolderTemp, "", pSquadratura, cmbScala.Text, pEdificio.Committente.ToString, pEdificio.Proprietà.ToString, pEdificio.Descrizione, pEdificio.Progettista.ToString)
@@ -781,6 +784,7 @@ Public Class frmAnteprima
                 PrintPreviewControl1.InvalidatePreview()
                 Me.Aggiorna()
             End If
+            frm.Dispose()
 
         End If
 
