@@ -39,7 +39,7 @@ Public Class frmEdificio_GruppiLocali
 
         If MsgBox("Elimino tutti i gruppi?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.Attenzione) = MsgBoxResult.No Then Exit Sub
         Archivi.ClGlobal.edificio.GruppiLocali.Clear()
-        Archivi.ClGlobal.edificio.GruppiLocali = Nothing
+        Archivi.ClGlobal.edificio.GruppiLocali = New List(Of Archivi.Edificio.gruppoLocali)
         MostraGruppi()
     End Sub
 
@@ -124,7 +124,7 @@ Public Class frmEdificio_GruppiLocali
         If checked Is Nothing OrElse checked.Count = 0 Then
             Dim nodo As DevComponents.AdvTree.Node = CType(e.Data.GetData("DevComponents.AdvTree.Node"), DevComponents.AdvTree.Node)
             ' A group node removes the whole group, while a room node removes only that room from
-            ' its parent group.
+            ' its parent group, or the group too when it was its only room.
             If nodo.Tag = 0 Then
                 Dim gru As Archivi.Edificio.gruppoLocali = Archivi.ClGlobal.edificio.GruppiLocali_Get(nodo.Name)
                 If gru IsNot Nothing Then Archivi.ClGlobal.edificio.GruppiLocali.Remove(gru)
@@ -133,7 +133,12 @@ Public Class frmEdificio_GruppiLocali
                 Dim gru As Archivi.Edificio.gruppoLocali = Archivi.ClGlobal.edificio.GruppiLocali_Get(nodo.Parent.Name)
                 If gru IsNot Nothing Then
                     gru.lista.Remove(nodo.Name)
-                    nodo.Remove()
+                    If gru.lista.Count = 0 Then
+                        Archivi.ClGlobal.edificio.GruppiLocali.Remove(gru)
+                        nodo.Parent.Remove()
+                    Else
+                        nodo.Remove()
+                    End If
                 End If
             End If
         End If
@@ -222,11 +227,21 @@ Public Class frmEdificio_GruppiLocali
                     Dim ref As String = ""
                     ' The first room already in the group is skipped so it is not listed twice.
                     If gru.lista.Count > 0 Then ref = gru.lista(0)
+                    Dim key As String = If(ref = "", checked(0).Name, ref)
+                    Dim refzona As Integer = dizioidlocali(key)
+                    Dim errore As Boolean
                     For i As Integer = 0 To checked.Count - 1
                         If ref = checked(i).Name Then Continue For
+                        If dizioidlocali(checked(i).Name) <> refzona Then
+                            errore = True
+                            Continue For
+                        End If
                         gru.lista.Add(checked(i).Name)
                     Next
                     gru.Aperto = True
+                    If errore Then
+                        MsgBox(String.Format("Il locale selezionato non appartiene alla stessa zona climatizzata del locale {0}", dizionomilocali(key)), MsgBoxStyle.Exclamation, "Attenzione")
+                    End If
                     ' An empty group is never stored.
                     If gru.lista.Count > 0 Then Archivi.ClGlobal.edificio.GruppiLocali.Add(gru)
 
