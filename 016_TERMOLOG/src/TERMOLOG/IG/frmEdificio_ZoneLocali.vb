@@ -179,6 +179,7 @@ Public Class frmEdificio_ZoneLocali
                 ' that call and reads it to pick the source tree's checked nodes.
                 Me.daIFC = True
                 AdvTreeIFC.DoDragDrop(e.Node, Windows.Forms.DragDropEffects.Copy)
+                Me.daIFC = False
             End If
         End If
     End Sub
@@ -707,9 +708,9 @@ Public Class frmEdificio_ZoneLocali
         AdvTreeEpiX.ClearAndDisposeAllNodes()
 
         For i = 0 To edificio.UnitàImmobiliari.Count - 1
-            ' The match is a substring test on the unit name. For example, selecting "A1" also
-            ' shows a unit named "A10".
-            If cmbEpiX.SelectedIndex > 0 AndAlso cmbEpiX.Text <> "" AndAlso Not edificio.UnitàImmobiliari.Item(i).Nome.Contains(cmbEpiX.Text) Then
+            ' The match is an exact test on the unit name. For example, selecting "A1" does not
+            ' show a unit named "A10".
+            If cmbEpiX.SelectedIndex > 0 AndAlso cmbEpiX.Text <> "" AndAlso edificio.UnitàImmobiliari.Item(i).Nome <> cmbEpiX.Text Then
                 Continue For
             End If
 
