@@ -97,6 +97,7 @@ Public Class frmFind
         wstr = txtTrova.Text.ToLower
         ' Empty text leaves the previous results in the list.
         If wstr = "" Then Exit Sub
+        Salva()
 
         ListView1.BeginUpdate()
         ListView1.Groups.Clear()
