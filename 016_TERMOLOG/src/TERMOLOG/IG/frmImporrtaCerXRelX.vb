@@ -15,7 +15,7 @@ Public Class frmImporrtaCerXRelX
     Dim nomezip As String
 
     Public Sub New()
-        nomezip = Clipboard.GetFileDropList(0)
+        If Clipboard.ContainsFileDropList() Then nomezip = Clipboard.GetFileDropList(0)
         InitializeComponent()
         initForm()
     End Sub
