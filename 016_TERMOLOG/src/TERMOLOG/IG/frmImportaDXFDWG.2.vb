@@ -328,7 +328,9 @@ Partial Public Class frmImportaDXFDWG
 
         ' The exclusion filter text is shared by all drawings and overwrites the previous file,
         ' because append is False.
+        Err.Clear()
         My.Computer.FileSystem.WriteAllText(IO.Path.Combine(Programma.Folder_INI, "FiltraLayers2.txt"), txtLayers.Text, False)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Information, My.Resources.Attenzione) : Return False
 
         ' The settings file is keyed on the drawing's file name only. Two drawings with the same
         ' name in different folders therefore share one settings file.
@@ -373,14 +375,16 @@ Partial Public Class frmImportaDXFDWG
         content.Append(cmbLayers_AggettiH.Text & vbCrLf)
         content.Append(cmbLayers_Pilastri.Text & vbCrLf)
         content.Append(cmbLayers_FiloCopertura.Text & vbCrLf)
-        content.Append(Str(CDbl(txtHMin.Text)).Trim & vbCrLf)
+        content.Append(Str(HMin).Trim & vbCrLf)
         content.Append(chkLayers_pilastri.Checked & vbCrLf)
         content.Append(chkLayers_Porte.Checked & vbCrLf)
         content.Append(chkLeggiStruttureDaFile.Checked & vbCrLf)
 
         Dim fileText As String = content.ToString
 
+        Err.Clear()
         My.Computer.FileSystem.WriteAllText(nomeFileMemo, fileText, False)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Information, My.Resources.Attenzione) : Return False
 
         Return True
     End Function
@@ -421,7 +425,7 @@ Partial Public Class frmImportaDXFDWG
         ' Shrinking the rectangle by one pixel on each side keeps the silver frame inside the
         ' painted area. DrawRectangle draws one pixel wider and taller than the rectangle it is
         ' given.
-        e.Graphics.DrawRectangle(Pens.Silver, Rectangle.Inflate(e.ClipRectangle, -1, -1))
+        e.Graphics.DrawRectangle(Pens.Silver, Rectangle.Inflate(DirectCast(sender, Control).ClientRectangle, -1, -1))
     End Sub
     Private Sub cmbLayers_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles cmbLayers_Pilastri.DragDrop, cmbLayers_Porte.DragDrop, cmbLayers_Ostacoli.DragDrop, cmbLayers_AggettiH.DragDrop, cmbLayers_Locali.DragDrop, cmbLayers_FiloCopertura.DragDrop, cmbLayers_Fili.DragDrop, cmbLayers_Finestre.DragDrop, cmbLayers_Pavimenti.DragDrop, cmbLayers_Muri.DragDrop, cmbLayers_Soffitti.DragDrop, cmbLayers.DragDrop
         On Error Resume Next
