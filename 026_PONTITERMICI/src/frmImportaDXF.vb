@@ -432,6 +432,7 @@ Public Class frmImportaDXF
 
         dove.Items.Clear()
         Dim [dim] As Single = ((dove.Width) / numColonne) - 18
+        model.Dispose()
         If nomeFile.ToLower.EndsWith(".dxf") Then
             model = DxfReader.Read(nomeFile)
         Else
@@ -468,6 +469,7 @@ Public Class frmImportaDXF
         If dove.Items.Count = 1 Then
             CType(dove.Items(0), DevComponents.DotNetBar.ButtonItem).Checked = True
         End If
+        model.Dispose()
         ProgressBar1.Visible = False
         dove.Refresh()
         Application.DoEvents()

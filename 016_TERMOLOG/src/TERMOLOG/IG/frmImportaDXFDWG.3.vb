@@ -23,7 +23,7 @@ Namespace TERMOLOG.IG
 Partial Public Class frmImportaDXFDWG
     Inherits RensaTra.LogicalForm
 
-    Private Sub chklayer_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles chklayer.DragDrop, chkLayers_Locali.DragDrop, chkLayers_Muri.DragDrop, cmbLayers_Fili.DragDrop, chkLayers_Finestre.DragDrop, chkLayers_Pavimenti.DragDrop, chkLayers_Soffitti.DragDrop, cmbLayers_FiloCopertura.DragDrop, cmbLayers_Porte.DragDrop, cmbLayers_Ostacoli.DragDrop, cmbLayers_AggettiH.DragDrop, cmbLayers_Pilastri.DragDrop
+    Private Sub chklayer_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles chklayer.DragDrop, chkLayers_Locali.DragDrop, chkLayers_Muri.DragDrop, chkLayers_Fili.DragDrop, chkLayers_Finestre.DragDrop, chkLayers_Pavimenti.DragDrop, chkLayers_Soffitti.DragDrop, chkLayers_FiloCopertura.DragDrop, chkLayers_Porte.DragDrop, chklayers_Ostacoli.DragDrop, chkLayers_aggettiH.DragDrop, chkLayers_pilastri.DragDrop
         ' A drop without text data fails here, and the error is swallowed. The checkbox has
         ' already been set, but the combo text stays unchanged.
         On Error Resume Next
@@ -70,11 +70,11 @@ Partial Public Class frmImportaDXFDWG
         End If
     End Sub
 
-    Private Sub chklayers_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles chklayer.DragEnter, chkLayers_Locali.DragEnter, chkLayers_Muri.DragEnter, chkLayers_Finestre.DragEnter, chkLayers_Pavimenti.DragEnter, chkLayers_Soffitti.DragEnter, chkLayers_FiloCopertura.DragEnter, chklayers_Ostacoli.DragEnter, chkLayers_aggettiH.DragEnter, chkLayers_pilastri.DragEnter
+    Private Sub chklayers_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles chklayer.DragEnter, chkLayers_Locali.DragEnter, chkLayers_Muri.DragEnter, chkLayers_Finestre.DragEnter, chkLayers_Pavimenti.DragEnter, chkLayers_Soffitti.DragEnter, chkLayers_FiloCopertura.DragEnter, chklayers_Ostacoli.DragEnter, chkLayers_aggettiH.DragEnter, chkLayers_pilastri.DragEnter, chkLayers_Fili.DragEnter, chkLayers_Porte.DragEnter
         e.Effect = DragDropEffects.All
     End Sub
 
-    Private Sub chklayers_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles chklayer.DragOver, chkLayers_Locali.DragOver, chkLayers_Muri.DragOver, chkLayers_Finestre.DragOver, chkLayers_Pavimenti.DragOver, chkLayers_Soffitti.DragOver, chkLayers_FiloCopertura.DragOver, chklayers_Ostacoli.DragOver, chkLayers_aggettiH.DragOver, chkLayers_pilastri.DragOver
+    Private Sub chklayers_DragOver(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles chklayer.DragOver, chkLayers_Locali.DragOver, chkLayers_Muri.DragOver, chkLayers_Finestre.DragOver, chkLayers_Pavimenti.DragOver, chkLayers_Soffitti.DragOver, chkLayers_FiloCopertura.DragOver, chklayers_Ostacoli.DragOver, chkLayers_aggettiH.DragOver, chkLayers_pilastri.DragOver, chkLayers_Fili.DragOver, chkLayers_Porte.DragOver
         e.Effect = DragDropEffects.All
     End Sub
 
@@ -171,7 +171,7 @@ Partial Public Class frmImportaDXFDWG
     Private Sub chkLayers_fili_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkLayers_Fili.CheckedChanged
         On Error Resume Next
 
-        chkAssociaAuto.Enabled = chkLayers_Finestre.Checked Or chkLayers_Muri.Checked Or chkLayers_Pavimenti.Checked Or chkLayers_Fili.Checked
+        chkAssociaAuto.Enabled = CalcolaCheck()
         cmbLayers_Fili.visible = chkLayers_Muri.Checked AndAlso chkLayers_Fili.Checked
 
         If chkLayers_Fili.Checked Then PreImposta(cmbLayers_Fili)
@@ -180,7 +180,7 @@ Partial Public Class frmImportaDXFDWG
     Private Sub chkLayers_porte_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkLayers_Porte.CheckedChanged
         On Error Resume Next
         cmbLayers_Porte.Visible = sender.checked
-        chkAssociaAuto.Enabled = chkLayers_Finestre.Checked Or chkLayers_Muri.Checked Or chkLayers_Pavimenti.Checked Or chkLayers_Porte.Checked
+        chkAssociaAuto.Enabled = CalcolaCheck()
         If chkLayers_Porte.Checked Then PreImposta(cmbLayers_Porte)
         altrichek()
     End Sub
@@ -314,6 +314,7 @@ Partial Public Class frmImportaDXFDWG
                 ' WaitForExit blocks the UI thread until the converter ends. The status form and
                 ' wait cursor are the only feedback meanwhile.
                 p.WaitForExit()
+                p.Dispose()
                 Me.UseWaitCursor = False
                 ' The converter's output is looked for beside the source with "_conv" appended,
                 ' e.g. C:\a\pianta.dwg -> C:\a\pianta_conv.dwg.
@@ -481,13 +482,14 @@ Partial Public Class frmImportaDXFDWG
         End If
 
         Pannello.BackColor = Color.White
-        Pannello.Controls.Clear()
+        Pannello.Items.Clear()
         ' Tile side leaves room for the scrollbar, one pixel per column gap and a 7-pixel margin.
         ' E.g. width 700, 6 columns, scrollbar 17: (700-6-1-17)/6-7 ≈ 105.7.
         Dim dimensioneQuadrato As Single = ((Pannello.Width - numColonne - 1 - SystemInformation.VerticalScrollBarWidth) / numColonne) - 7
 
         Pannello.AutoScroll = True
 
+        model.Dispose()
         If nomefile.ToLower.EndsWith(".dxf") Then
             model = DxfReader.Read(nomefile)
         Else
@@ -515,6 +517,7 @@ Partial Public Class frmImportaDXFDWG
 
         Pannello.RecalcLayout()
         Pannello.Refresh()
+        model.Dispose()
         ' Records the file the tiles now show, so the page-change handler can skip rebuilding.
         WizardPage3.Tag = Label3.Tag
 
