@@ -73,7 +73,7 @@ Partial Public Class frmImportaDXFDWG
 
             xFile_Sorgente = Label3.Tag
             ' The file opens with the application associated with its extension.
-            Process.Start(xFile_Sorgente)
+            X = Process.Start(xFile_Sorgente)
             X.WaitForExit()
         End If
     End Sub
