@@ -291,13 +291,13 @@ Public Class frmIntestazioniStampe
         sb.Append(IIf(chkBasso_SX.Checked, "1", "0") & "|")
         sb.Append(IIf(chkBasso_CEN.Checked, "1", "0") & "|")
         sb.Append(IIf(chkBasso_DX.Checked, "1", "0") & "|")
-        sb.Append(txtAlto_Sx.Text + "|")
-        sb.Append(txtAlto_CEN.Text + "|")
-        sb.Append(txtAlto_DX.Text + "|")
-        sb.Append(txtBasso_SX.Text + "|")
-        sb.Append(txtBasso_CEN.Text + "|")
+        sb.Append(Replace(txtAlto_Sx.Text, "|", "") + "|")
+        sb.Append(Replace(txtAlto_CEN.Text, "|", "") + "|")
+        sb.Append(Replace(txtAlto_DX.Text, "|", "") + "|")
+        sb.Append(Replace(txtBasso_SX.Text, "|", "") + "|")
+        sb.Append(Replace(txtBasso_CEN.Text, "|", "") + "|")
         ' The last field has no trailing "|", so Split on reload yields exactly 12 items.
-        sb.Append(txtBasso_DX.Text)
+        sb.Append(Replace(txtBasso_DX.Text, "|", ""))
 
         ' The file is overwritten, not appended to. If the write fails, Resume Next still applies
         ' the fonts and updates the properties.
@@ -338,12 +338,12 @@ Public Class frmIntestazioniStampe
     End Sub
 
     Private Sub frmIntestazioniStampe_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
-        If chkBasso_SX.Checked Then Me.txtBasso_SX.Focus()
-        If chkBasso_CEN.Checked Then Me.txtBasso_CEN.Focus()
-        If chkBasso_DX.Checked Then Me.txtBasso_DX.Focus()
-        If chkAlto_SX.Checked Then Me.txtAlto_Sx.Focus()
-        If chkAlto_CEN.Checked Then Me.txtAlto_CEN.Focus()
-        If chkAlto_DX.Checked Then Me.txtAlto_DX.Focus()
+        If Not chkBasso_SX.Checked Then Me.txtBasso_SX.Focus()
+        If Not chkBasso_CEN.Checked Then Me.txtBasso_CEN.Focus()
+        If Not chkBasso_DX.Checked Then Me.txtBasso_DX.Focus()
+        If Not chkAlto_SX.Checked Then Me.txtAlto_Sx.Focus()
+        If Not chkAlto_CEN.Checked Then Me.txtAlto_CEN.Focus()
+        If Not chkAlto_DX.Checked Then Me.txtAlto_DX.Focus()
 
     End Sub
 
