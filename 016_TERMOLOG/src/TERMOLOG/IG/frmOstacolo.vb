@@ -163,6 +163,11 @@ Public Class frmOstacolo
             Exit Sub
         End If
 
+        If cmbForma.SelectedIndex = 1 AndAlso Not (IsNumeric(txtL.Text) AndAlso IsNumeric(txtP.Text)) Then
+            MsgBox("Specifica dimensioni valide", vbInformation, My.Resources.Resources.Attenzione)
+            Exit Sub
+        End If
+
         Registra()
 
 
@@ -487,7 +492,7 @@ Public Class frmOstacolo
         '****************************************************************************************************************************************************************************************
         If TypeOf Struttura.Grafica.BrushInterno Is SolidBrush Then
             ColoreFill = CType(Struttura.Grafica.BrushInterno, SolidBrush).Color
-            TipoFill = HatchStyle.Shingle
+            TipoFill = CType(53, HatchStyle)
         Else
             ColoreFill = CType(Struttura.Grafica.BrushInterno, HatchBrush).ForegroundColor
             TipoFill = CType(Struttura.Grafica.BrushInterno, HatchBrush).HatchStyle
@@ -509,7 +514,7 @@ Public Class frmOstacolo
 
         ' The model name is applied after the category index, because changing the category
         ' refills cmbTipoAlbero and resets it to the first model.
-        If cmbTipoAlbero.Visible Then
+        If pModo = E_MODO_FRMOSTACOLO.ALBERO Then
             If Struttura.modelloAlbero <> "" Then cmbTipoAlbero.Text = Struttura.modelloAlbero
         End If
 
@@ -698,7 +703,8 @@ Public Class frmOstacolo
         Dim ricalcolaCentro As Boolean
 
         ' If a text box does not convert to a number, that assignment is skipped and the previous
-        ' value is kept. Saving still goes on and the dialog closes with OK.
+        ' value is kept. Saving still goes on and the dialog closes with OK; only a rectangle's
+        ' sizes are checked first, in OK_Button_Click.
         On Error Resume Next
 
         ' Compared before PuntoInserimento is overwritten on the next line. Only a change of
@@ -920,7 +926,7 @@ Public Class frmOstacolo
                 For idx As Integer = 1 To 12
                     gridMesi(1, idx).BackColor = Color.White
                 Next
-                txtH.Text = "1,5"
+                txtH.Text = "1" & TERMOLOG.Strumenti.Programma.Sep_Dec() & "5"
                 txtDiametro.Text = "1"
             Else
                 txtH.Text = "10"
