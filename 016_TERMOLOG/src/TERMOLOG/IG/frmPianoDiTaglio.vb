@@ -49,6 +49,10 @@ Public Class frmPianoDiTaglio
 
             MsgBox(My.Resources.Il_nome_è_necessario, MsgBoxStyle.Information, My.Resources.Attenzione)
 
+        ElseIf Not IsNumeric(Me.txtDistanza.Text) Then
+
+            Me.txtDistanza.Focus()
+
         Else
 
             Registra()
@@ -114,16 +118,20 @@ Public Class frmPianoDiTaglio
     End Sub
     ''' <summary>
     ''' Writes type and distance into Piano before asking for a name, because getNome reads them
-    ''' from the plane itself.
+    ''' from the plane itself, then puts the previous values back.
     ''' </summary>
     Private Sub CalcolaNome()
         On Error Resume Next
 
         If Me.chknomeauto.Tag = "A" Then Exit Sub
 
+        Dim tipoPrec = Me.Piano.Tipo
+        Dim distanzaPrec = Me.Piano.Distanza
         Me.Piano.Tipo = Me.cmbTipo.SelectedIndex
         Me.Piano.Distanza = Me.txtDistanza.Text
         Me.txtNome.Text = ClGlobal.edificio.PianiDiTAglio.getNome(Me.Piano)
+        Me.Piano.Tipo = tipoPrec
+        Me.Piano.Distanza = distanzaPrec
 
     End Sub
 
