@@ -12,7 +12,14 @@ Public Class frmRiconosciPolilinea
     Private Property livelloCorrente As Integer
 
     Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
-        If Not LeggiPunti() Then
+        Dim trovata As Boolean
+        Try
+            trovata = LeggiPunti()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Attenzione)
+            Return
+        End Try
+        If Not trovata Then
             ' The dialog stays open after a miss so another layer can be tried.
             MsgBox(My.Resources.Nel_layer & ComboBox1.Text & My.Resources._non_ho_trovato_nessuna_polili, MsgBoxStyle.Information, My.Resources.Attenzione)
         Else
@@ -61,20 +68,20 @@ Public Class frmRiconosciPolilinea
     End Sub
 
     Public Function LeggiPunti() As Boolean
-        ' Any run-time error here skips to the next statement instead of reaching the caller.
-        On Error Resume Next
+        Dim deltaX As Single = ClGlobal.edificio.Livelli(livelloCorrente).SfondoDXF.DeltaX
+        Dim deltay As Single = ClGlobal.edificio.Livelli(livelloCorrente).SfondoDXF.Deltay
+
         Dim modl As WW.Cad.Model.DxfModel
         If nomeFile.ToLower.EndsWith(".dxf") Then
             modl = WW.Cad.IO.DxfReader.Read(nomeFile)
         Else
             modl = WW.Cad.IO.DwgReader.Read(nomeFile)
         End If
+        ' From here on any run-time error skips to the next statement instead of reaching the caller.
+        On Error Resume Next
         Dim newpl As Drawing.PointF
         Dim lw As WW.Cad.Model.Entities.DxfLwPolyline
         Dim pl3D As WW.Cad.Model.Entities.DxfPolyline2D
-
-        Dim deltaX As Single = ClGlobal.edificio.Livelli(livelloCorrente).SfondoDXF.DeltaX
-        Dim deltay As Single = ClGlobal.edificio.Livelli(livelloCorrente).SfondoDXF.Deltay
 
         For i = 0 To modl.Entities.Count - 1
             ' Exact, case-sensitive match on the layer text; only LWPOLYLINE and POLYLINE entities
