@@ -102,7 +102,7 @@ Partial Public Class frmSfondo_Wiz
 
     Private Sub chkLayers_fili_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLayers_Fili.CheckedChanged
         On Error Resume Next
-        chkAssociaAuto.Enabled = chkLayers_Finestre.Checked Or chkLayers_Muri.Checked Or chkLayers_Pavimenti.Checked Or chkLayers_Fili.Checked
+        chkAssociaAuto.Enabled = CalcolaCheck()
         cmbLayers_Fili.Visible = chkLayers_Muri.Checked AndAlso chkLayers_Fili.Checked
 
         If chkLayers_Fili.Checked = True Then PreImposta(cmbLayers_Fili)
@@ -112,7 +112,7 @@ Partial Public Class frmSfondo_Wiz
     Private Sub chkLayers_porte_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLayers_Porte.CheckedChanged
         On Error Resume Next
         cmbLayers_Porte.Visible = sender.checked
-        chkAssociaAuto.Enabled = chkLayers_Finestre.Checked Or chkLayers_Muri.Checked Or chkLayers_Pavimenti.Checked Or chkLayers_Porte.Checked
+        chkAssociaAuto.Enabled = CalcolaCheck()
         If chkLayers_Porte.Checked = True Then PreImposta(cmbLayers_Porte)
         altrichek()
     End Sub
@@ -297,6 +297,7 @@ Partial Public Class frmSfondo_Wiz
                 ' This blocks the UI thread until the converter exits, because the _conv file has
                 ' to exist before it is checked below.
                 p.WaitForExit()
+                p.Dispose()
                 Me.UseWaitCursor = False
                 ' The extension is kept, e.g. C:\disegni\pianta.dwg becomes
                 ' C:\disegni\pianta_conv.dwg in the same folder.
@@ -467,11 +468,13 @@ Partial Public Class frmSfondo_Wiz
         If nomefile.ToLower.EndsWith(".dxf") Then oModeldxf = WW.Cad.IO.DxfReader.Read(nomefile) Else oModeldxf = WW.Cad.IO.DwgReader.Read(nomefile)
         Pannello.BackColor = Color.White
         Pannello.Controls.Clear()
+        Pannello.Items.Clear()
         ' Tile side per column after separators, scrollbar and a 7 px margin. For example, a 600
         ' px panel with 6 columns and a 17 px scrollbar gives (600-6-1-17)/6-7 = 89.
         Dim larghezza As Single = (Pannello.Width - numColonne - 1 - SystemInformation.VerticalScrollBarWidth) / numColonne - 7
         Pannello.AutoScroll = True
 
+        If oModeldxf IsNot Nothing Then oModeldxf.Dispose()
         If nomefile.ToLower.EndsWith(".dxf") Then oModeldxf = WW.Cad.IO.DxfReader.Read(nomefile) Else oModeldxf = WW.Cad.IO.DwgReader.Read(nomefile)
 
         Dim nomelayerminus As String = ""
@@ -492,6 +495,7 @@ Partial Public Class frmSfondo_Wiz
         Next
         Pannello.RecalcLayout()
         Pannello.Refresh()
+        oModeldxf.Dispose()
 
         ' Recording the file shown lets WizardPageChanged skip rebuilding the tiles when page 3 is
         ' re-entered for the same file.
