@@ -51,7 +51,12 @@ Partial Public Class frmImportaDXFDWG
             Dim xPath As String = Path.GetDirectoryName(Label3.Tag)
             Dim xNonePartial As String = Path.GetFileName(Label3.Tag)
 
+            Err.Clear()
             FileCopy(Label3.Tag, Path.Combine(xPath, "Copia di " + xNonePartial))
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+                Exit Sub
+            End If
             ' From here on Tag points to the copy, so the analysis and any later step use the
             ' copy, not the original file.
             Label3.Tag = Path.Combine(xPath, "Copia di " + xNonePartial)

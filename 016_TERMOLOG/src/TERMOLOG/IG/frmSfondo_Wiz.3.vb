@@ -21,7 +21,12 @@ Partial Public Class frmSfondo_Wiz
 
             Dim p As String = IO.Path.GetDirectoryName(Label3.Tag)
             Dim fn As String = IO.Path.GetFileName(Label3.Tag)
+            Err.Clear()
             FileCopy(Label3.Tag, IO.Path.Combine(p, "Copia di " & fn))
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+                Exit Sub
+            End If
             Label3.Tag = IO.Path.Combine(p, "Copia di " & fn)
             MsgBox(My.Resources.Resources.Copia_creata, MsgBoxStyle.Information, My.Resources.Resources.Attenzione)
             ' The copy becomes the current file and is analysed in place of the original.

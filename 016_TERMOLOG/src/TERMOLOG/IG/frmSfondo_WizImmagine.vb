@@ -619,7 +619,12 @@ Public Class frmSfondo_WizImmagine
       Dim cart As String = System.IO.Path.GetDirectoryName(Me.Label3.Tag)
       Dim n As String = System.IO.Path.GetFileName(Me.Label3.Tag)
       ' The copy goes in the same folder, and later edits target it through Tag.
+      Err.Clear()
       FileCopy(Me.Label3.Tag, System.IO.Path.Combine(cart, "Copia di " & n))
+      If Err.Number <> 0 Then
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+        Exit Sub
+      End If
       Me.Label3.Tag = System.IO.Path.Combine(cart, "Copia di " & n)
       MsgBox(My.Resources.Copia_creata, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, My.Resources.Attenzione)
       n = System.IO.Path.GetFileName(Me.Label3.Tag)
