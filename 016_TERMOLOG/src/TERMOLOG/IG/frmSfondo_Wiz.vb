@@ -385,7 +385,7 @@ Partial Public Class frmSfondo_Wiz
         sb.Append(cmbLayers_AggettiH.Text & vbCrLf)
         sb.Append(cmbLayers_Pilastri.Text & vbCrLf)
         sb.Append(cmbLayers_FiloCopertura.Text & vbCrLf)
-        sb.Append(Str(CDbl(txtHMin.Text)).Trim & vbCrLf)
+        sb.Append(Str(HMin).Trim & vbCrLf)
         sb.Append(chkLayers_pilastri.Checked & vbCrLf)
         sb.Append(chkLayers_Porte.Checked & vbCrLf)
         sb.Append(chkLeggiStruttureDaFile.Checked & vbCrLf)
@@ -428,7 +428,7 @@ Partial Public Class frmSfondo_Wiz
         On Error Resume Next
         ' DrawRectangle covers width + 1 and height + 1 pixels. Shrinking by one pixel keeps the
         ' right and bottom edges inside the area being painted.
-        e.Graphics.DrawRectangle(Pens.Silver, Rectangle.Inflate(e.ClipRectangle, -1, -1))
+        e.Graphics.DrawRectangle(Pens.Silver, Rectangle.Inflate(DirectCast(sender, Control).ClientRectangle, -1, -1))
     End Sub
 
 #Region "DRAWDROP"
@@ -496,8 +496,8 @@ Partial Public Class frmSfondo_Wiz
     ''' </summary>
     Private Sub chklayer_DragDrop(sender As Object, e As DragEventArgs) _
         Handles chkLayers_Soffitti.DragDrop, chkLayers_Pavimenti.DragDrop, chkLayers_Locali.DragDrop, _
-        chkLayers_Finestre.DragDrop, chkLayers_Muri.DragDrop, chklayer.DragDrop, cmbLayers_Fili.DragDrop, _
-        cmbLayers_Porte.DragDrop, cmbLayers_AggettiH.DragDrop, cmbLayers_Ostacoli.DragDrop, cmbLayers_Pilastri.DragDrop, cmbLayers_FiloCopertura.DragDrop
+        chkLayers_Finestre.DragDrop, chkLayers_Muri.DragDrop, chklayer.DragDrop, chkLayers_Fili.DragDrop, _
+        chkLayers_Porte.DragDrop, chkLayers_aggettiH.DragDrop, chklayers_Ostacoli.DragDrop, chkLayers_pilastri.DragDrop, chkLayers_FiloCopertura.DragDrop
         On Error Resume Next
         If sender Is chklayer Then
             chklayer.Checked = True
@@ -531,7 +531,7 @@ Partial Public Class frmSfondo_Wiz
             cmbLayers_Ostacoli.Text = e.Data.GetData(DataFormats.Text).ToString.Substring(1)
         ElseIf sender Is chkLayers_pilastri Then
             chkLayers_pilastri.Checked = True
-            chkLayers_pilastri.Text = e.Data.GetData(DataFormats.Text).ToString.Substring(1)
+            cmbLayers_Pilastri.Text = e.Data.GetData(DataFormats.Text).ToString.Substring(1)
         ElseIf sender Is chkLayers_aggettiH Then
             chkLayers_aggettiH.Checked = True
             chkLayers_aggettiH.Text = e.Data.GetData(DataFormats.Text).ToString.Substring(1)
@@ -541,7 +541,7 @@ Partial Public Class frmSfondo_Wiz
         ElseIf sender Is chkLayers_FiloCopertura Then
             chkLayers_FiloCopertura.Checked = True
 
-            chkLayers_FiloCopertura.Text = e.Data.GetData(DataFormats.Text).ToString.Substring(1)
+            cmbLayers_FiloCopertura.Text = e.Data.GetData(DataFormats.Text).ToString.Substring(1)
         End If
     End Sub
 
@@ -550,14 +550,14 @@ Partial Public Class frmSfondo_Wiz
     Handles chkLayers_Soffitti.DragEnter, chkLayers_Pavimenti.DragEnter, chkLayers_Locali.DragEnter, _
     chkLayers_Finestre.DragEnter, chkLayers_Muri.DragEnter, chklayer.DragEnter, _
     chkLayers_aggettiH.DragEnter, chklayers_Ostacoli.DragEnter, chkLayers_pilastri.DragEnter, _
-    chkLayers_FiloCopertura.DragEnter
+    chkLayers_FiloCopertura.DragEnter, chkLayers_Fili.DragEnter, chkLayers_Porte.DragEnter
         e.Effect = DragDropEffects.All
     End Sub
 
     Private Sub chklayers_DragOver(sender As Object, e As DragEventArgs) _
     Handles chkLayers_Soffitti.DragOver, chkLayers_Pavimenti.DragOver, chkLayers_Locali.DragOver, chkLayers_Finestre.DragOver, chkLayers_Muri.DragOver, _
     chklayer.DragOver, chkLayers_aggettiH.DragOver, chklayers_Ostacoli.DragOver, _
-    chkLayers_pilastri.DragOver, chkLayers_FiloCopertura.DragOver
+    chkLayers_pilastri.DragOver, chkLayers_FiloCopertura.DragOver, chkLayers_Fili.DragOver, chkLayers_Porte.DragOver
         e.Effect = DragDropEffects.All
     End Sub
 #End Region
