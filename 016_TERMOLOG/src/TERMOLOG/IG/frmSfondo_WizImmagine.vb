@@ -204,17 +204,19 @@ Public Class frmSfondo_WizImmagine
     percorso = scegliFile(NomeFile)
     If percorso <> "" Then
       NomeFile = percorso
+      oldNomefile = NomeFile
+      CreaCopia()
       Aggiorna()
     End If
 
   End Sub
 
   Private Sub ToolStripButton2_Click_1(sender As Object, e As EventArgs) Handles btnModifica.Click
-    Duplica()
+    Modifica()
   End Sub
 
   Private Sub ToolStripButton3_Click_1(sender As Object, e As EventArgs) Handles btnDuplica.Click
-    Modifica()
+    Duplica()
 
   End Sub
 
@@ -255,7 +257,7 @@ Public Class frmSfondo_WizImmagine
       pMd = New PointF(e.X, e.Y)
       pctAnteprima.Invalidate()
     Else
-      If e.Button = MouseButtons.Left Then
+      If e.Button = MouseButtons.Left AndAlso chkCalibra.Checked Then
         'Sposta alla posizione del mouse
         If oldx <> 0 Then BMPDX += (e.X - oldx) / pScalaX
         If oldy <> 0 Then BMPDy += (e.Y - oldy) / pScalaX
@@ -454,7 +456,8 @@ Public Class frmSfondo_WizImmagine
           ' White pixels become transparent so the image below shows through.
           attr.SetColorKey(Color.White, Color.White)
           Dim i As New Rectangle(px, py, rw, bw)
-          e.Graphics.DrawImage(pImmaginePrima, i, 0, 0, W, bw, GraphicsUnit.Pixel, attr)
+          e.Graphics.DrawImage(pImmaginePrima, i, 0, 0, pImmaginePrima.Width, pImmaginePrima.Height, GraphicsUnit.Pixel, attr)
+          attr.Dispose()
         End If
       End If
     End If
@@ -467,6 +470,7 @@ Public Class frmSfondo_WizImmagine
       attr.SetColorKey(Color.White, Color.White)
       Dim i As New Rectangle(px, py, rw, H * pScalaX)
       e.Graphics.DrawImage(pImmagine, i, 0, 0, W, H, GraphicsUnit.Pixel, attr)
+      attr.Dispose()
     End If
 
     Dim myRedPen As New Pen(Color.Red, 3)
@@ -521,11 +525,15 @@ Public Class frmSfondo_WizImmagine
           End If
         End If
         ' pMisurare is the distance the user entered, not one that was computed.
-        e.Graphics.DrawString(pMisurare.ToString("0.00") & " m", New Font("Segoe UI", 12.0F, FontStyle.Bold), System.Drawing.Brushes.Black, (pu.X + pd.X) / 2.0F, (pu.Y + pd.Y) / 2.0F, sf)
+        Dim fnt As New Font("Segoe UI", 12.0F, FontStyle.Bold)
+        e.Graphics.DrawString(pMisurare.ToString("0.00") & " m", fnt, System.Drawing.Brushes.Black, (pu.X + pd.X) / 2.0F, (pu.Y + pd.Y) / 2.0F, sf)
+        fnt.Dispose()
+        sf.Dispose()
 
       End If
     End If
 
+    myRedPen.Dispose()
     pctAnteprima.Focus()
   End Sub
 
@@ -604,9 +612,9 @@ Public Class frmSfondo_WizImmagine
 
       'un file scelto, o uno vecchio?
       scegliFile = ofd.FileName
+      Me.Label3.Text = scegliFile
+      Me.Label3.Tag = scegliFile
     End If
-    Me.Label3.Text = scegliFile
-    Me.Label3.Tag = scegliFile
     scegliFile = scegliFile
   End Function
 
@@ -644,7 +652,7 @@ Public Class frmSfondo_WizImmagine
       Dim d As String = Me.Label3.Tag
 
       Dim pINFO As New Process()
-      Process.Start(d)
+      pINFO = Process.Start(d)
       pINFO.WaitForExit()
     End If
   End Sub
@@ -709,7 +717,7 @@ Public Class frmSfondo_WizImmagine
     On Error Resume Next
     ' The file is reloaded from disk and saved back on every click, so filters add up. For
     ' example, two brightness clicks give +20.
-    Dim immagine As New Kaliko.ImageLibrary.KalikoImage(Me.Label3.Text.ToString)
+    Dim immagine As New Kaliko.ImageLibrary.KalikoImage(Me.Label3.Tag.ToString)
     Return immagine
   End Function
 
@@ -787,6 +795,8 @@ Public Class frmSfondo_WizImmagine
     percorso = scegliFile(NomeFile)
     If percorso <> "" Then
       NomeFile = percorso
+      oldNomefile = NomeFile
+      CreaCopia()
       Aggiorna()
     End If
   End Sub
@@ -809,7 +819,7 @@ Public Class frmSfondo_WizImmagine
       Exit Sub
     End If
     ' This copies the source back over the working copy and drops every edit. oldNomefile is set
-    ' only in the Shown handler.
+    ' whenever a new source file is taken.
     System.IO.File.Copy(oldNomefile, NomeFile, True)
     Aggiorna()
     pctImmagine.Invalidate()
@@ -822,7 +832,9 @@ Public Class frmSfondo_WizImmagine
 
 
         ' W and H come from the file and serve as the source rectangle in both Paint handlers.
+        Dim vecchia As Image = pImmagine
         pImmagine = Strumenti.Immagini.CaricaImmagine(NomeFile)
+        If vecchia IsNot Nothing AndAlso vecchia IsNot pImmagine Then vecchia.Dispose()
         W = Strumenti.Immagini.GetSizeImmagine(NomeFile).Width
         H = Strumenti.Immagini.GetSizeImmagine(NomeFile).Height
         pScalaX = pctImmagine.Height / pImmagine.Height
