@@ -141,8 +141,8 @@ Public Class UcRicercaRadiatori
         If item Is Nothing Then
             Return Nothing
         Else
-            Dim val As New clValvoleDetentori
-            val.readFromDB(item.Name, Nothing)
+            Dim oggetti_disponibili As New clListaOggettiDisponibili
+            oggetti_disponibili.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.RADIATORE)
 
             Dim dtRet As New DataTable
             dtRet.Columns.Add("IdRadiatore", GetType(Integer))
@@ -151,10 +151,15 @@ Public Class UcRicercaRadiatori
             dtRet.Columns.Add("Descrizione")
             ' NewRow does not add the row to dtRet; the row only carries the table's columns.
             Dim riga = dtRet.NewRow()
-            riga("IdRadiatore") = val.idDB
-            riga("Marca") = val.Marca
-            riga("Modello") = val.Modello
-            riga("Descrizione") = val.Marca & " - " & val.Modello & " - " & val.Tipo
+            For Each elem In oggetti_disponibili
+                If CStr(elem.idDB) = item.Name Then
+                    riga("IdRadiatore") = elem.idDB
+                    riga("Marca") = elem.Marca
+                    riga("Modello") = elem.Modello
+                    riga("Descrizione") = elem.Descrizione
+                    Exit For
+                End If
+            Next
             Return riga
         End If
     End Function
