@@ -197,9 +197,9 @@ Public Class UcRicercaRadiatori
             Try
                 Dim oggetti_disponibili As New clListaOggettiDisponibili
                 oggetti_disponibili.CaricaOggettiDisponibili(clClasseBase.E_TIPO_OGGETTO.RADIATORE)
-                ' With no records the caller gets a table without columns, while DTLookup keeps
-                ' the empty table just built, which a later non-forced call returns.
-                If oggetti_disponibili.Count = 0 Then Return New DataTable
+                ' With no records the caller gets the empty table just built, which DTLookup
+                ' keeps and a later non-forced call returns.
+                If oggetti_disponibili.Count = 0 Then Return DTLookup
                 For Each elem In oggetti_disponibili
                     Dim dr As DataRow
                     dr = DTLookup.NewRow
