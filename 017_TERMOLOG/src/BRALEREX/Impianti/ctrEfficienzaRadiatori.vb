@@ -36,11 +36,15 @@ Namespace TERMOLOG.Impianti
             Next
 
             cmbRad.DisplayMember = "Text"
-            cmbRad.SelectedIndex = 0
+            If cmbRad.Items.Count > 0 Then cmbRad.SelectedIndex = 0
 
             cmbRad.EndUpdate()
 
-            graficoEfficienzaRadiatore()
+            If cmbRad.Items.Count > 0 Then
+                graficoEfficienzaRadiatore()
+            Else
+                LabelX1.Visible = False
+            End If
         End Sub
 
         Public Sub graficoEfficienzaRadiatore()
@@ -130,7 +134,7 @@ Namespace TERMOLOG.Impianti
                 If w > t Then testo = "diminuisce" Else testo = "aumenta"
                 Dim perc As Single
                 ' Example: w = 800, t = 600 gives 25.0 and "diminuisce".
-                perc = 100 * (1 - (t / w))
+                perc = 100 * Math.Abs(1 - (t / w))
 
                 LabelX1.Text = String.Format("La potenza del singolo elemento {0} del <b>{3}</b>%: " & _
                                              "da <b>{1}</b> a <b>{2}</b> W/m²", testo, w.ToString("N0"), t.ToString("N0"), perc.ToString("N1"))
@@ -161,7 +165,7 @@ Namespace TERMOLOG.Impianti
 
         Public Sub New_Load()
             Mostra()
-            CtrGraficoRisultati2.Visible = True
+            CtrGraficoRisultati2.Visible = (cmbRad.Items.Count > 0)
         End Sub
     End Class
 End Namespace
