@@ -290,7 +290,7 @@ Public Class ctrElencoPannelli
                     passo_infittimento_su_tutto = True
                 End If
 
-                coll_passi_imponibili.Clear()
+                coll_passi_imponibili = New Specialized.StringCollection
                 ' Pitches arrive as ";"-separated text with "." decimals. They are converted to
                 ' the local separator so the choices match typed input. "-" sits at index 0, so
                 ' ChoiceList(1) is the first real pitch.
@@ -308,6 +308,10 @@ Public Class ctrElencoPannelli
                 foglioPAN(numRiga%, e_col.infittito).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Right
 
                 foglioPAN(numRiga%, e_col.infittito).CellValueType = GetType(Boolean)
+                If Pannello.Infittisci Then
+                    foglioPAN(numRiga%, e_col.passoinfittimento).CellType = "TextBox"
+                    foglioPAN(numRiga%, e_col.areainfittimento).CellType = "TextBox"
+                End If
                 foglioPAN(numRiga%, e_col.locale).Borders.Left = Griglia.bordoGriglia
 
             Next
@@ -471,6 +475,7 @@ Public Class ctrElencoPannelli
             End If
 
         End If
+        frmPA.Dispose()
 
     End Sub
 
@@ -542,7 +547,7 @@ Public Class ctrElencoPannelli
 
         Select Case foglioPAN.CurrentCell.ColIndex
 
-            Case e_col.carico, e_col.maggiorazione, e_col.profondita, e_col.areainfittimento, e_col.passo
+            Case e_col.carico, e_col.maggiorazione, e_col.profondita, e_col.areainfittimento, e_col.passo, e_col.passoinfittimento
                 ' Only digits and the local decimal separator are accepted in these columns.
                 e.Handled = Decimali.txtNumbersWithDecimalOnly(e.KeyChar, foglioPAN.CurrentCell.Renderer.ControlText, Trim(Sep_Dec))
 
@@ -618,7 +623,7 @@ Public Class ctrElencoPannelli
                 Case e_col.areainfittimento
                     oggetto.AreaInf = newval
                 Case e_col.profondita
-                    oggetto.Profondità = newval
+                    oggetto.Profondità = CDbl(newval) / 1000.0
             End Select
         Next
     End Sub
@@ -630,7 +635,7 @@ Public Class ctrElencoPannelli
         ' An orange indicator marks a length taken from the executive drawing.
         If e.ColIndex = 6 AndAlso foglioPAN(e.RowIndex, 6).Tag = "1" Then
             e.Cancel = True
-            e.Graphics.FillRectangle(New SolidBrush(Color.Orange), e.IndicatorBounds)
+            e.Graphics.FillRectangle(Brushes.Orange, e.IndicatorBounds)
         End If
     End Sub
 
