@@ -136,7 +136,7 @@ Partial Public Class ctrRisultati
 
                 ' The column-1 Tag holds an object index and the column-0 Tag a GUID. A row click
                 ' reads these back to redraw the charts.
-                griglia(numRiga, 1).Tag = arrTubi(i)
+                griglia(numRiga, 1).Tag = arrConnettoriPerTubo(i)(0)
                 griglia(numRiga, 0).Tag = pImpianto.collOggetti(arrConnettoriPerTubo(i)(0)).GUID
 
                 ' The comparisons are strict, so on ties the first row wins. These row numbers
@@ -267,8 +267,8 @@ Partial Public Class ctrRisultati
 
             If arrConnettoriPerTubo.Count > 0 Then
 
-                aggiornaChartCollettore(arrTubi(0), pImpianto.collOggetti(arrConnettoriPerTubo(0)(0)).GUID, ChartControl1, True)
-                aggiornaChartCollettore(arrTubi(0), pImpianto.collOggetti(arrConnettoriPerTubo(0)(0)).GUID, ChartControl2, False)
+                aggiornaChartCollettore(arrConnettoriPerTubo(0)(0), pImpianto.collOggetti(arrConnettoriPerTubo(0)(0)).GUID, ChartControl1, True)
+                aggiornaChartCollettore(arrConnettoriPerTubo(0)(0), pImpianto.collOggetti(arrConnettoriPerTubo(0)(0)).GUID, ChartControl2, False)
 
             End If
 
@@ -578,7 +578,7 @@ Partial Public Class ctrRisultati
                 griglia(numRiga, 3).Text = IIf(Not DEMO, arrConnessPerditeTe(j).ToString("#,##0.0"), "demo")
                 griglia(numRiga, 4).Text = IIf(Not DEMO, arrConnessPortateTe(j).ToString("#,##0.0"), "demo")
 
-                griglia(numRiga, 1).Tag = arrTubi(i)
+                griglia(numRiga, 1).Tag = arrConnettoriPerTe(i)(0)
                 griglia(numRiga, 0).Tag = pImpianto.collOggetti(arrConnettoriPerTe(i)(0)).GUID
 
                 If arrConnessPerditeTe(j) > maxPerdita Then
@@ -687,8 +687,8 @@ Partial Public Class ctrRisultati
 
             If arrConnettoriPerTe.Count > 0 Then
 
-                aggiornaChartCollettore(arrTubi(0), pImpianto.collOggetti(arrConnettoriPerTe(0)(0)).GUID, ChartControl1, True)
-                aggiornaChartCollettore(arrTubi(0), pImpianto.collOggetti(arrConnettoriPerTe(0)(0)).GUID, ChartControl2, False)
+                aggiornaChartCollettore(arrConnettoriPerTe(0)(0), pImpianto.collOggetti(arrConnettoriPerTe(0)(0)).GUID, ChartControl1, True)
+                aggiornaChartCollettore(arrConnettoriPerTe(0)(0), pImpianto.collOggetti(arrConnettoriPerTe(0)(0)).GUID, ChartControl2, False)
 
             End If
 
