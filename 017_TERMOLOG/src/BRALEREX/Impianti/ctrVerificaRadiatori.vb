@@ -245,6 +245,7 @@ Public Class ctrVerificaRadiatori
     Private Sub foglio_CellDoubleClick(sender As Object, e As GridCellClickEventArgs) Handles foglio.CellDoubleClick
         On Error Resume Next
         Dim t = foglio(e.RowIndex, E_COL.terminale).Tag
+        If t Is Nothing Then Exit Sub
         RaiseEvent VisualizzaElemento(Me, New EventArgsImpianti(CInt(t)))
     End Sub
 
