@@ -136,7 +136,9 @@ Partial Public Class frmArchivioCollettori
     End Sub
 
     Private Sub txt_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtKv001_mandata.KeyPress, _
-            txtProduttore.KeyPress, txtModello.KeyPress, txtDescrizione.KeyPress
+            txtProduttore.KeyPress, txtModello.KeyPress, txtDescrizione.KeyPress, txtKv001_ritorno.KeyPress, _
+            txtCodice.KeyPress, txtDiametro.KeyPress, txtDiametroDerivazioni.KeyPress, txtFiInt.KeyPress, _
+            txtL.KeyPress, txtH.KeyPress, txtInterasse.KeyPress
 
         On Error Resume Next
         ' Edits are tracked only when an existing record is open.
@@ -168,6 +170,9 @@ Partial Public Class frmArchivioCollettori
         txtKv001_mandata.Text = "0"
         txtKv001_ritorno.Text = "0"
         txtInterasse.Text = "50"
+        txtFiInt.Text = "0"
+        txtH.Text = "0"
+        txtL.Text = "0"
         CtrImage1.NomeImmagine = ""
         Checkprf.Checked = False
         ' Index 0 is treated as Csi and any other index as kv. A new record defaults to kv.
@@ -194,15 +199,15 @@ Partial Public Class frmArchivioCollettori
         UpDownDerivazioni.Value = istanzaColl.Derivazioni
         txtDiametro.Text = istanzaColl.DiametroCommerciale
         txtDiametroDerivazioni.Text = istanzaColl.DiametroDerivazioni
-        txtFiInt.Text = istanzaColl.DiametroInterno.ToString("0.0")
+        txtFiInt.Text = istanzaColl.DiametroInterno.ToString("R")
         ' The same two text boxes hold either Csi or kv0,01 values, depending on the stored
         ' method.
         If istanzaColl.MetodoDiCalcolo = E_METODO_CALCOLO_PERDITE.Csi Then
-            txtKv001_mandata.Text = istanzaColl.Csi.ToString("N2")
-            txtKv001_ritorno.Text = istanzaColl.CsiRitorno.ToString("N2")
+            txtKv001_mandata.Text = CSng(istanzaColl.Csi).ToString("R")
+            txtKv001_ritorno.Text = CSng(istanzaColl.CsiRitorno).ToString("R")
         Else ' kv 
-            txtKv001_mandata.Text = istanzaColl.kv001_mandata.ToString("N2")
-            txtKv001_ritorno.Text = istanzaColl.kv001_ritorno.ToString("N2")
+            txtKv001_mandata.Text = istanzaColl.kv001_mandata.ToString("R")
+            txtKv001_ritorno.Text = istanzaColl.kv001_ritorno.ToString("R")
         End If
 
         cmbMateriale.Text = istanzaColl.Materiale
@@ -224,7 +229,7 @@ Partial Public Class frmArchivioCollettori
     ''' </summary>
     Private Function Registra() As Boolean
 
-        On Error Resume Next
+        On Error GoTo ErroreRegistra
 
         If Not controlliCampi() Then Return False
         istanzaColl.Marca = txtProduttore.Text
@@ -251,13 +256,16 @@ Partial Public Class frmArchivioCollettori
         istanzaColl.codice = txtCodice.Text
         istanzaColl.Capitolato = txtCapitolato.Text
         istanzaColl.MetodoDiCalcolo = cmbMetodoDiCalcolo.SelectedIndex
-        istanzaColl.writeOnDB(Nothing, False)
+        If istanzaColl.writeOnDB(Nothing, False) = 0 Then Return False
         ' Keeping the new id makes later saves and Duplica act on the stored row. From then on,
         ' edits also mark the form as modified.
         p_Id = istanzaColl.idDB
         Me.Text = My.Resources.ARCHIVIO_COLLETTORI_Modifica_e
 
         Return True
+ErroreRegistra:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.ATTENZIONE)
+        Return False
     End Function
 
     ''' <summary>
@@ -275,9 +283,9 @@ Partial Public Class frmArchivioCollettori
         OGG = New Archivi.clCollettore
         OGG.pathDB = ""
         OGG.Marca = txtProduttore.Text
-        ' The entered text becomes the copy's code. Modello and Capitolato are not set on the
+        ' The entered text becomes the copy's model. Codice and Capitolato are not set on the
         ' copy.
-        OGG.codice = descr
+        OGG.Modello = descr
         OGG.Descrizione = txtDescrizione.Text
         OGG.Derivazioni = UpDownDerivazioni.Value
         OGG.DiametroCommerciale = txtDiametro.Text
@@ -412,6 +420,7 @@ Partial Public Class frmArchivioCollettori
             lblPerditeNome1.Text = "kv0,01 mandata"
             lblPerditeNome2.Text = "kv0,01 ritorno"
         End If
+        AggiornaGrafico()
 
 
     End Sub
