@@ -206,6 +206,7 @@ Public Class frmArchivioCurve_T_Rubinetti_Valvole
             ' save.
             txtCsi.Text = f.TextBox1.Text
         End If
+        f.Dispose()
 
 
     End Sub
@@ -233,9 +234,9 @@ Public Class frmArchivioCurve_T_Rubinetti_Valvole
 
     End Sub
 
-    Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtCosto.KeyPress
+    Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtCosto.KeyPress, txtDescrizione.KeyPress, txtProduttore.KeyPress, txtModello.KeyPress, txtFiInt.KeyPress, txtCsi.KeyPress, txtCodice.KeyPress, txtCapitolato.KeyPress, txtDiametro.KeyPress
         On Error Resume Next
-        ' Only keystrokes in txtCosto mark the record as changed, and only when editing an
+        ' Keystrokes in the text fields mark the record as changed, but only when editing an
         ' existing one (pId > 0). A new record closes without the confirmation prompt.
         If pId > 0 Then pModificato = True
     End Sub
@@ -308,11 +309,11 @@ Public Class frmArchivioCurve_T_Rubinetti_Valvole
         ' method before txtCsi is filled.
         cmbMetodoDiCalcolo.SelectedIndex = istanza.MetodoDiCalcolo
         If istanza.MetodoDiCalcolo = clClasseBase.E_METODO_CALCOLO_PERDITE.CRAMER Then
-            ' The value is shown rounded to one decimal, for example 0.75 becomes 0,8 with a comma
-            ' separator. Leggi reads back that rounded text, so saving without editing stores 0.8.
-            txtCsi.Text = CDbl(istanza.Csi).ToString("0.0")
+            ' The value is shown in full with the current culture's separator, for example 0.75
+            ' becomes 0,75. Leggi reads back that text, so saving without editing stores 0.75.
+            txtCsi.Text = CSng(istanza.Csi).ToString("R")
         Else
-            txtCsi.Text = CDbl(istanza.kv001).ToString("0.0")
+            txtCsi.Text = CSng(istanza.kv001).ToString("R")
         End If
         txtDescrizione.Text = istanza.Descrizione
         txtProduttore.Text = istanza.Marca
@@ -350,24 +351,24 @@ Public Class frmArchivioCurve_T_Rubinetti_Valvole
         Select Case pCheCosa
             Case E_TIPO.T
                 Leggi(txtModello.Text, istanzaT)
-                istanzaT.writeOnDB(Nothing, False)
+                If istanzaT.writeOnDB(Nothing, False) = 0 Then Return False
                 ' After the first save pId holds the database id, so the form is in edit mode from
                 ' then on.
                 pId = istanzaT.idDB
                 Me.Text = My.Resources.Archivio_T_Modifica_eliminazio
             Case E_TIPO.Curve
                 Leggi(txtModello.Text, istanzaCurva)
-                istanzaCurva.writeOnDB(Nothing, False)
+                If istanzaCurva.writeOnDB(Nothing, False) = 0 Then Return False
                 pId = istanzaCurva.idDB
                 Me.Text = My.Resources.Archivio_Curve_Modifica_elimin
             Case E_TIPO.Rubinetti
                 Leggi(txtModello.Text, istanzaRubinetto)
-                istanzaRubinetto.writeOnDB(Nothing, False)
+                If istanzaRubinetto.writeOnDB(Nothing, False) = 0 Then Return False
                 pId = istanzaRubinetto.idDB
                 Me.Text = My.Resources.Archivio_Rubinetti_Modifica_el0
             Case E_TIPO.Valvole
                 Leggi(txtModello.Text, istanzaValvola)
-                istanzaValvola.writeOnDB(Nothing, False)
+                If istanzaValvola.writeOnDB(Nothing, False) = 0 Then Return False
                 pId = istanzaValvola.idDB
                 Me.Text = My.Resources.Archivio_Valvole_Modifica_elim
         End Select
@@ -428,11 +429,16 @@ Public Class frmArchivioCurve_T_Rubinetti_Valvole
             Exit Function
         End If
 
-        ' The text is only checked for emptiness. A non-numeric value passes here and is handled
-        ' by Leggi's skipped conversion.
+        ' The text is checked for emptiness here, and the numeric fields are checked below so
+        ' that Leggi's conversions do not skip a value.
         If txtFiInt.Text = "" Then
             MsgBox(My.Resources.Inserire_il_diametro, MsgBoxStyle.Information, My.Resources.Attenzione0)
             txtFiInt.Focus()
+            Exit Function
+        End If
+
+        If Not IsNumeric(txtFiInt.Text) OrElse Not IsNumeric(txtCosto.Text) OrElse Not IsNumeric(txtCsi.Text) Then
+            MsgBox(My.Resources.Inserire_un_valore_numerico_pe, MsgBoxStyle.Information, My.Resources.Attenzione0)
             Exit Function
         End If
 
