@@ -243,7 +243,7 @@ Public Class frmArchivioTubi
     End Sub
 
     Private Function Registra() As Boolean
-        On Error Resume Next
+        On Error GoTo ErroreRegistra
 
         If Not controlliCampi() Then Return False
 
@@ -260,13 +260,17 @@ Public Class frmArchivioTubi
         istanzaTubo.Costo = CSng(txtCosto.Text)
         istanzaTubo.Preferito = Checkprf.Checked
 
-        istanzaTubo.writeOnDB(Nothing, False)
+        If istanzaTubo.writeOnDB(Nothing, False) = 0 Then Return False
         ' After the first save of a new record, p_Id takes the new id, so the form switches to
         ' edit mode.
         p_Id = istanzaTubo.idDB
         Me.Text = My.Resources.ARCHIVIO_TUBI_Modifica_elimina
 
         Return True
+
+ErroreRegistra:
+        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.ATTENZIONE)
+        Return False
 
     End Function
 

@@ -317,7 +317,7 @@ Public Class frmArchivioPannelli
         istanzaPannello.Preferito = Checkprf.Checked
 
         'Scrittura nel DB: 
-        istanzaPannello.writeOnDB(Nothing, False)
+        If istanzaPannello.writeOnDB(Nothing, False) = 0 Then Return False
 
         ' p_Id takes the id the record received when written.
         p_Id = istanzaPannello.idDB
