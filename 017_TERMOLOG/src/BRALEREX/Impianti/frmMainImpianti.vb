@@ -31,6 +31,7 @@ Partial Class frmMainImpianti
 			Dim sr As StreamReader = New StreamReader(Path.Combine(Path.Combine(FolderTemp, "temp"), "Anagrafiche.xml"))
 
 			Dim reader As XmlTextReader = New XmlTextReader(sr)
+			Try
 			' With no resolver, the reader does not fetch external DTDs or entities referenced by
 			' the file.
 			reader.XmlResolver = Nothing
@@ -165,8 +166,11 @@ Partial Class frmMainImpianti
 					End Select
 				End If
 			End While
+			Finally
 			reader.Close()
 			reader.Dispose()
+			sr.Dispose()
+			End Try
 
 
 			'recupero informazioni nuove generate dentro l'xml
