@@ -64,6 +64,7 @@ Partial Public Class frmDefaultGrafico
 
             oggetto.istanzaDisegno.spessorelinea = cmbSpessore.Text
             oggetto.istanzaDisegno.colore = Button5.BackColor
+            oggetto.istanzadisegno.colorelineacommento = Button2.BackColor
             oggetto.istanzadisegno.coloretesto = Button6.BackColor
 
             ' Saving must stay last so every property assigned above is included in the stored
