@@ -46,7 +46,10 @@ Public Class InterventoPerStampa
 
         ' Any earlier report with the same name is removed before saving.
         If (IO.File.Exists(nomeFileFinale)) Then IO.File.Delete(nomeFileFinale)
+        Err.Clear()
         wd.Save(nomeFileFinale)
+        Dim erroreSalvataggio As Exception = Nothing
+        If Err.Number <> 0 Then erroreSalvataggio = Err.GetException()
         wd.Close()
         wd.Dispose()
 
@@ -57,6 +60,9 @@ Public Class InterventoPerStampa
                 IO.File.Delete(f)
             End If
         Next
+
+        ' The caller has no handler: a failed save is told here, and no file is left to open.
+        If erroreSalvataggio IsNot Nothing Then MsgBox(erroreSalvataggio.Message, MsgBoxStyle.Exclamation)
 
     End Sub
 
@@ -237,9 +243,9 @@ Public Class InterventoPerStampa
         Dim carico As Double = 0
         For Each locale As clLocaleImpianti In pImpianto.collLocali
             carico += Math.Round(locale.Watt, 0)
-            ' For a room with zero Area, Watt / Area is not a finite number, and Format prints it
-            ' as text instead of a figure.
-            dataSet.Tables("Carico_Locale").Rows.Add(IIf(locale.NomeZona IsNot Nothing, locale.NomeZona, ""), IIf(locale.NomeLocale IsNot Nothing, locale.NomeLocale, ""), ClGlobal.edificio.GetLivello(locale.GUIDLivello).Nome, Format(locale.TempInterna, "N1"), Format(locale.Area, "N2"), Format(locale.Volume, "N2"), Format(locale.Watt, "N0"), Format(locale.Watt / locale.Area, "N0"))
+            ' For a room with zero Area, Watt / Area is not a finite number, and bonificaNumero
+            ' prints it as "-".
+            dataSet.Tables("Carico_Locale").Rows.Add(IIf(locale.NomeZona IsNot Nothing, locale.NomeZona, ""), IIf(locale.NomeLocale IsNot Nothing, locale.NomeLocale, ""), ClGlobal.edificio.GetLivello(locale.GUIDLivello).Nome, Format(locale.TempInterna, "N1"), Format(locale.Area, "N2"), Format(locale.Volume, "N2"), Format(locale.Watt, "N0"), bonificaNumero(locale.Watt / locale.Area, 0))
         Next
 
         ' The totals row is blank in every column except Carico.
@@ -387,7 +393,7 @@ Public Class InterventoPerStampa
                     Else
                         potenzaEfficiente = 0
                     End If
-                    dataSet.Tables("RadiatoriGeom").Rows.Add(ClGlobal.edificio.Livelli(i).Nome, pImpianto.collLocali.Find(radiatore.GUID_Locale).NomeLocale, radiatore.codice, radiatore.numElementi, radiatore.Percentuale, radiatore.Maggiorazione, (100 * potenzaEfficiente).ToString("N0"), radiatore.istanzaCalcolo.Portata.ToString("N2"), radiatore.Efficienza.ToString("N0"), radiatore.Larghezza.ToString("#,##0"))
+                    dataSet.Tables("RadiatoriGeom").Rows.Add(ClGlobal.edificio.Livelli(i).Nome, If(radiatore.GUID_Locale = "", "non assegnato", pImpianto.collLocali.Find(radiatore.GUID_Locale).NomeLocale), radiatore.codice, radiatore.numElementi, radiatore.Percentuale, radiatore.Maggiorazione, (100 * potenzaEfficiente).ToString("N0"), radiatore.istanzaCalcolo.Portata.ToString("N2"), radiatore.Efficienza.ToString("N0"), radiatore.Larghezza.ToString("#,##0"))
                 Next
 
                 Dim listaVent2 As List(Of clVentilconvettore) = pImpianto.collOggetti.GetVentilConvettori(False, ClGlobal.edificio.Livelli(i).Nome)
@@ -399,7 +405,7 @@ Public Class InterventoPerStampa
                     End If
                     ' Fan-coil rows put QNom in the Efficienza column and "-" in Lunghezza, since
                     ' there is no length to report.
-                    dataSet.Tables("RadiatoriGeom").Rows.Add(ClGlobal.edificio.Livelli(i).Nome, pImpianto.collLocali.Find(vent.GUID_Locale).NomeLocale, vent.codice, vent.numElementi, vent.Percentuale, vent.Maggiorazione, (100 * potenzaEfficiente).ToString("N0"), vent.istanzaCalcolo.Portata.ToString("N2"), vent.QNom.ToString("N0"), "-")
+                    dataSet.Tables("RadiatoriGeom").Rows.Add(ClGlobal.edificio.Livelli(i).Nome, If(vent.GUID_Locale = "", "non assegnato", pImpianto.collLocali.Find(vent.GUID_Locale).NomeLocale), vent.codice, vent.numElementi, vent.Percentuale, vent.Maggiorazione, (100 * potenzaEfficiente).ToString("N0"), vent.istanzaCalcolo.Portata.ToString("N2"), vent.QNom.ToString("N0"), "-")
                 Next
 
             Next i
@@ -460,7 +466,7 @@ Public Class InterventoPerStampa
                     End If
                     ' Panel rows show AreaPannello where radiators show the element count, and
                     ' LunghezzaDiCalcolo as a whole number.
-                    dataSet.Tables("PannelliGeom").Rows.Add(ClGlobal.edificio.Livelli(i).Nome, pImpianto.collLocali.Find(pan.GUID_Locale).NomeLocale, pan.codice, pan.AreaPannello, pan.Percentuale, pan.Maggiorazione, (100 * potenzaEfficiente).ToString("N0"), pan.istanzaCalcolo.Portata.ToString("N2"), pan.PassoDiCalcolo.ToString("0.0"), pan.istanzaCalcolo.LunghezzaDiCalcolo.ToString("0"))
+                    dataSet.Tables("PannelliGeom").Rows.Add(ClGlobal.edificio.Livelli(i).Nome, If(pan.GUID_Locale = "", "non assegnato", pImpianto.collLocali.Find(pan.GUID_Locale).NomeLocale), pan.codice, pan.AreaPannello, pan.Percentuale, pan.Maggiorazione, (100 * potenzaEfficiente).ToString("N0"), pan.istanzaCalcolo.Portata.ToString("N2"), pan.PassoDiCalcolo.ToString("0.0"), pan.istanzaCalcolo.LunghezzaDiCalcolo.ToString("0"))
                 Next
 
             Next i
@@ -536,20 +542,25 @@ Public Class InterventoPerStampa
         ' Each active scenario adds one row with an icon. With neither scenario active the table
         ' has no rows, and RemoveEmptyGroup removes the Intervento region.
         If pImpianto.Scenario_SostGen Then
-            Dim immagineIcona As Image = My.Resources.ristrutturazione_impianto
-            immagineIcona = Strumenti.Immagini.Ridimensiona(immagineIcona, 50)
+            Dim immagineRisorsa As Image = My.Resources.ristrutturazione_impianto
+            Dim immagineIcona As Image = Strumenti.Immagini.Ridimensiona(immagineRisorsa, 50)
+            If immagineIcona IsNot immagineRisorsa Then immagineRisorsa.Dispose()
             ' With TMandata 70, DeltaT 20, Scenario_TMandata 55 and Scenario_DeltaT 10, this reads
             ' "Temperatura di mandata 70° con ∆T=20 → 55° con ∆T=10".
             dataSet.Tables("Intervento").Rows.Add(immagineIcona, "Intervento sul generatore", String.Concat("Temperatura di mandata ", String.Format("{0}° con ∆T={1} →", pImpianto.TMandata.ToString("N0"), pImpianto.DeltaT.ToString("N0")), String.Format(" {0}° con ∆T={1}", pImpianto.Scenario_TMandata.ToString("N0"), pImpianto.Scenario_DeltaT.ToString("N0"))))
         End If
 
         If pImpianto.Scenario_Isolamento Then
-            Dim immagineIcona As Image = My.Resources.riqualificazione_involucro
-            immagineIcona = Strumenti.Immagini.Ridimensiona(immagineIcona, 50)
+            Dim immagineRisorsa As Image = My.Resources.riqualificazione_involucro
+            Dim immagineIcona As Image = Strumenti.Immagini.Ridimensiona(immagineRisorsa, 50)
+            If immagineIcona IsNot immagineRisorsa Then immagineRisorsa.Dispose()
             dataSet.Tables("Intervento").Rows.Add(immagineIcona, "Intervento sull'involucro", String.Format("Riduzione della potenza dispersa del {0}%", pImpianto.Scenario_IsolamentoGrado.ToString("N0")))
         End If
 
         word.MailMerge.ExecuteNestedGroup(dataSet, tables)
+        For Each rigaIcona As DataRow In dataSet.Tables("Intervento").Rows
+            CType(rigaIcona("icona"), Image).Dispose()
+        Next
 
         '3.3
         dataSet = New DataSet
@@ -579,7 +590,7 @@ Public Class InterventoPerStampa
         For Each locale As clLocaleImpianti In pImpianto.collLocali
             ' As in 2.2, the total adds per-room values after rounding to whole watts.
             carico += Math.Round(locale.Watt * isolamento, 0)
-            dataSet.Tables("Carico_LocalePost").Rows.Add(IIf(locale.NomeZona IsNot Nothing, locale.NomeZona, ""), IIf(locale.NomeLocale IsNot Nothing, locale.NomeLocale, ""), ClGlobal.edificio.GetLivello(locale.GUIDLivello).Nome, Format(locale.TempInterna, "N1"), Format(locale.Area, "N2"), Format(locale.Volume, "N2"), Format(locale.Watt * isolamento, "N0"), Format(locale.Watt * isolamento / locale.Area, "N0"))
+            dataSet.Tables("Carico_LocalePost").Rows.Add(IIf(locale.NomeZona IsNot Nothing, locale.NomeZona, ""), IIf(locale.NomeLocale IsNot Nothing, locale.NomeLocale, ""), ClGlobal.edificio.GetLivello(locale.GUIDLivello).Nome, Format(locale.TempInterna, "N1"), Format(locale.Area, "N2"), Format(locale.Volume, "N2"), Format(locale.Watt * isolamento, "N0"), bonificaNumero(locale.Watt * isolamento / locale.Area, 0))
         Next
 
         dataSet.Tables("Carico_LocalePost").Rows.Add("", "", "", "", "", "", Format(carico, "N0"), "")
