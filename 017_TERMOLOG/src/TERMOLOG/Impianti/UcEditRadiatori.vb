@@ -130,8 +130,9 @@ Public Class UcEditRadiatori
             Return MyBase.Salva
         Catch ex As Exception
             LogWriter.Log.WriteException(ex)
-            ' Any failure, including a CSng conversion, is only logged. The user sees no message
-            ' and the base Salva is skipped.
+            ' Any failure, including a CSng conversion, is logged and shown to the user, and the
+            ' base Salva is skipped.
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Attenzione0)
             Return False
         Finally
             Cursor.Current = Cursors.Default
@@ -231,32 +232,37 @@ Public Class UcEditRadiatori
     End Sub
 
     ''' <summary>
-    ''' Empty or non-numeric text in any numeric field makes CSng throw. CheckValiditaCampi lets
+    ''' Empty numeric fields are read as 0. Non-numeric text makes CSng throw. CheckValiditaCampi lets
     ''' empty numeric fields through, and txtCosto is not checked there.
     ''' </summary>
     Private Sub ReadCampiFromControllo()
         istanzaRad.Marca = txtMarca.Text
         istanzaRad.Modello = cmbMod.Text
         istanzaRad.Tipo = cmbTipo.Text
-        istanzaRad.a = CSng(txtA.Text)
-        istanzaRad.b = CSng(txtB.Text)
-        istanzaRad.c = CSng(txtC.Text)
-        istanzaRad.d = CSng(txtD.Text)
-        istanzaRad.Costo = CSng(txtCosto.Text)
-        istanzaRad.Acqua = CSng(txtCapacitaAcqua.Text)
-        istanzaRad.Qn = CSng(txtQn.Text)
+        istanzaRad.a = LeggiSingle(txtA.Text)
+        istanzaRad.b = LeggiSingle(txtB.Text)
+        istanzaRad.c = LeggiSingle(txtC.Text)
+        istanzaRad.d = LeggiSingle(txtD.Text)
+        istanzaRad.Costo = LeggiSingle(txtCosto.Text)
+        istanzaRad.Acqua = LeggiSingle(txtCapacitaAcqua.Text)
+        istanzaRad.Qn = LeggiSingle(txtQn.Text)
         istanzaRad.Certificato = txtNCertificato.Text
-        istanzaRad.n = CSng(txtEsponenteN.Text)
+        istanzaRad.n = LeggiSingle(txtEsponenteN.Text)
         istanzaRad.Filettatura = txtFilettatura.Text
         istanzaRad.Materiale = cmbMateriale.Text
-        istanzaRad.Peso = CSng(txtPeso.Text)
-        istanzaRad.gn = CSng(txtGn.Text)
-        istanzaRad.hn = CSng(txtDiffPress.Text)
+        istanzaRad.Peso = LeggiSingle(txtPeso.Text)
+        istanzaRad.gn = LeggiSingle(txtGn.Text)
+        istanzaRad.hn = LeggiSingle(txtDiffPress.Text)
         istanzaRad.Preferito = chkPreferito.Checked
         ' The picture is stored as the full path held by the picture box.
         istanzaRad.Immagine = PictureBox.PathImmagine
         istanzaRad.PezzoUnico = chkPezzoUnico.Checked
     End Sub
+
+    Private Function LeggiSingle(ByVal testo As String) As Single
+        If Trim(testo) = "" Then Return 0
+        Return CSng(testo)
+    End Function
 
     Private Sub RiempiCombo()
         ' A failure in MarcaModelloTipo, or a list left Nothing, skips the throwing line. A combo
