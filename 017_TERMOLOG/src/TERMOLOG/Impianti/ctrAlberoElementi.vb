@@ -290,7 +290,7 @@ Public Class ctrAlberoElementi
             ' Every branch adds at least two cells, so index 2 always exists. The higher indexes
             ' are right-aligned only when the count checks allow it.
             nodeFiglio.Cells(2).StyleNormal = ElementStyle2
-            If nodeFiglio.Cells.Count > 4 Then nodeFiglio.Cells(3).StyleNormal = ElementStyle2
+            If nodeFiglio.Cells.Count > 3 Then nodeFiglio.Cells(3).StyleNormal = ElementStyle2
             If nodeFiglio.Cells.Count > 4 Then nodeFiglio.Cells(4).StyleNormal = ElementStyle2
             If nodeFiglio.Cells.Count > 5 Then nodeFiglio.Cells(5).StyleNormal = ElementStyle2
             If nodeFiglio.Cells.Count > 6 Then nodeFiglio.Cells(6).StyleNormal = ElementStyle2
@@ -488,7 +488,9 @@ Public Class ctrAlberoElementi
         End Select
 
         ' A cancelled dialog leaves the list and tree untouched.
-        If frm.ShowDialog() = DialogResult.Cancel Then Exit Sub
+        Dim ret As DialogResult = frm.ShowDialog()
+        frm.Dispose()
+        If ret = DialogResult.Cancel Then Exit Sub
 
         elementiDB.Clear() 'Così ricarica l'elenco
         Call New_Load(True)
@@ -539,6 +541,7 @@ Public Class ctrAlberoElementi
 
 
         ret = frm.ShowDialog()
+        frm.Dispose()
         If ret = DialogResult.Cancel Then Exit Sub
 
         ' Setting Id before the load makes the list reload just this record; it is reset to 0
@@ -801,8 +804,9 @@ Public Class ctrAlberoElementi
         Dim selezionaUltimo As Boolean = e.Argument
         ' A new list is built on the worker thread and replaces the field. The tree is filled only
         ' in RunWorkerCompleted, on the UI thread.
-        elementiDB = New clListaOggettiDisponibili
-        elementiDB.CaricaOggettiDisponibili(oggettoDaCaricare)
+        Dim listaNuova As New clListaOggettiDisponibili
+        listaNuova.CaricaOggettiDisponibili(oggettoDaCaricare)
+        elementiDB = listaNuova
         e.Result = selezionaUltimo
     End Sub
 
