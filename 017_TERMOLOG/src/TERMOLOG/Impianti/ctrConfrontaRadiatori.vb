@@ -126,8 +126,8 @@ Public Class ctrConfrontaRadiatori
         Next
 
         foglio.ColStyles(E_COL.locale).CellTipText = "Livello, locale, nome del radiatore"
-        foglio.ColStyles(E_COL.terminale).CellTipText = "Numero di elementi"
-        foglio.ColStyles(E_COL.elementi).CellTipText = "Percentuale di carico affidato al radiatore"
+        foglio.ColStyles(E_COL.terminale).CellTipText = "Codice del radiatore"
+        foglio.ColStyles(E_COL.elementi).CellTipText = "Numero di elementi"
         foglio.ColStyles(E_COL.copertura).CellTipText = "Rapporto fra la potenza emessa e quella richiesta"
         foglio.ColStyles(E_COL.portata).CellTipText = "Portata d'acqua richiesta dal radiatore"
         foglio.ColStyles(E_COL.efficienza).CellTipText = "Potenza emessa dal singolo elemento del radiatore"
