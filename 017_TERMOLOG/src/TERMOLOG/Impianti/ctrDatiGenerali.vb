@@ -152,7 +152,7 @@ Public Class ctrDatiGenerali
     End Sub
 
     Public Function Registra() As Boolean
-        ' Returns True even when a step here failed and was skipped.
+        ' Returns True even when a step here other than the altitude failed and was skipped.
         On Error Resume Next
         Impianto.Impianto_Edificio = ControlliStringhe.controlloStringaDaRegistrare(txtEdificio.Text, False)
         Impianto.Impianto_Indirizzo = ControlliStringhe.controlloStringaDaRegistrare(txtIndirizzo.Text, False)
@@ -165,7 +165,9 @@ Public Class ctrDatiGenerali
         Impianto.Impianto_Provincia = ControlliStringhe.controlloStringaDaRegistrare(txtProvincia.Text, False)
 
         Impianto.Impianto_NumeroCivico = txtCivico.Text
+        Err.Clear()
         Impianto.Altezza = CDbl(txtH.Text)
+        Dim altezzaOk As Boolean = (Err.Number = 0)
 
         Impianto.Impianto_Immagine = CtrImage1.NomeImmagine
         Impianto.Impianto_CAP = txtCAP.Text
@@ -180,6 +182,7 @@ Public Class ctrDatiGenerali
 
         Impianto.Intro = txtIntro.Text
 
+        If Not altezzaOk Then Return False
         Modificato = False
         Return True
 
