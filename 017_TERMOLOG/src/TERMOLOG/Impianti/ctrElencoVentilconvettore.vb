@@ -277,7 +277,7 @@ Public Class ctrElencoVentilconvettore
       Dim iTot As Single
       Dim cKey As String
 
-      Dim PCOLL As New Dictionary(Of String, Integer)
+      Dim PCOLL As New Dictionary(Of String, Single)
       Dim PLocale As New Dictionary(Of String, List(Of Integer))
 
       With Me.foglioVENT
@@ -318,7 +318,7 @@ Public Class ctrElencoVentilconvettore
          Next
 
          Dim St As Boolean = True
-         Dim pLoc As KeyValuePair(Of String, Integer)
+         Dim pLoc As KeyValuePair(Of String, Single)
          For Each pLoc In PCOLL
             ' A room passes when its shares total 100, within 0.1. Rooms that pass are removed
             ' from PLocale, so only the rows of failing rooms are painted red below.
@@ -366,6 +366,12 @@ Public Class ctrElencoVentilconvettore
          End If
 
          Dim cValore As String = .CurrentCell.Renderer.ControlText
+
+         If Not (colIndex = e_col.elementi AndAlso (cValore = "" OrElse cValore = "-")) AndAlso Not IsNumeric(cValore) Then
+            MessageBox.Show("Inserire un valore numerico")
+            Call MostraVentilConvettori()
+            Exit Sub
+         End If
 
          ' The edited text is copied to every row of the first selection range. Floor header rows
          ' have no GUID and are skipped.
@@ -451,6 +457,10 @@ Public Class ctrElencoVentilconvettore
 
          For i As Integer = iTopCambio To iBottomCambio
 
+            Dim guid As String = .Item(i, e_col.locale).Tag
+            If guid = "" Then Continue For
+            Dim cv As clVentilconvettore = Me.pImpianto.collOggetti.Find(guid)
+
             ' Only a click in the first 16 px of the elementi cell counts: the point 16 px to the
             ' left must land in an earlier column. That area is the lock icon, and the click
             ' toggles it on every row of the selection.
@@ -460,11 +470,13 @@ Public Class ctrElencoVentilconvettore
 
                   .Item(i, e_col.elementi).Text = "-"
                   .Item(i, e_col.elementi).ImageIndex = 1
+                  cv.numElementi = 0
 
                Else
 
                   .Item(i, e_col.elementi).Text = 1
                   .Item(i, e_col.elementi).ImageIndex = 0
+                  cv.numElementi = 1
 
                End If
 
