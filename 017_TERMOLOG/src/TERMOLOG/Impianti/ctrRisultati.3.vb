@@ -553,7 +553,7 @@ Namespace TERMOLOG.Impianti
                             ElseIf pImpianto.collOggetti(IndObj).isAdduzione Then
                                 newRow.Text = String.Format("{0} - {1} - Ø = {2} mm", DirectCast(pImpianto.collOggetti(IndObj).codice, Object), DirectCast(pImpianto.collOggetti(IndObj), clAdduzione).ToString(), DirectCast(pImpianto.collOggetti(IndObj), clAdduzione).De)
                             ElseIf pImpianto.collOggetti(IndObj).isVentilConvettore Then
-                                newRow.Text = String.Format("{0} - {1} - Ø = {2} mm", DirectCast(pImpianto.collOggetti(IndObj).codice, Object), DirectCast(pImpianto.collOggetti(IndObj), clVentilconvettore).ToString(), DirectCast(pImpianto.collOggetti(IndObj), clPannello).De)
+                                newRow.Text = String.Format("{0} - {1}", DirectCast(pImpianto.collOggetti(IndObj).codice, Object), DirectCast(pImpianto.collOggetti(IndObj), clVentilconvettore).ToString())
                             End If
                             velJ = pImpianto.collOggetti(IndObj).istanzaCalcolo.Velocita
                             ' Restores the sign convention so the checks below can tell too fast
