@@ -382,13 +382,15 @@ Partial Public Class ctrRisultati
                 Dim pot As Single
                 ' Column 8 holds a percentage as text ("NN %") and column 3 holds the element
                 ' count. Rows where either is 0 are skipped, which also avoids dividing by zero.
-                Dim plano = CSng(foglioRad.Item(row, 8).Text.Replace(" %", ""))
-                Dim num = CSng(foglioRad.Item(row, 3).CellValue)
+                Dim plano As Single = 0
+                Dim num As Single = 0
+                plano = CSng(foglioRad.Item(row, 8).Text.Replace(" %", ""))
+                num = CSng(foglioRad.Item(row, 3).CellValue)
                 If plano = 0 Or num = 0 Then Continue For
 
                 ' New count = ceil(count × 100 / percentage), with a minimum of 1. For example, 8
-                ' elements at "80 %" give 10. Column 8 is then rewritten as 100 × new count /
-                ' percentage, rounded to a whole number ("13 %" here).
+                ' elements at "80 %" give 10. Column 8 is then rewritten as percentage × new count /
+                ' old count, rounded to a whole number ("100 %" here).
                 pot = Math.Ceiling((num * 100) / plano)
                 If pot = 0 Then pot = 1
                 ' PassoImposto and ImponiPasso are set together with numElementi so the chosen
@@ -397,7 +399,7 @@ Partial Public Class ctrRisultati
                 rad.ImponiPasso = True
                 rad.numElementi = pot
                 foglioRad.Item(row, 3).CellValue = pot
-                foglioRad.Item(row, 8).CellValue = ((100 * pot) / plano).ToString("0") & " %"
+                foglioRad.Item(row, 8).CellValue = ((plano * pot) / num).ToString("0") & " %"
             End If
         Next
     End Sub
@@ -415,9 +417,14 @@ Partial Public Class ctrRisultati
                 End If
             Next
         Else
-            ' Switching off resets the grid's Standard base style to Static rather than resetting
-            ' each column-3 cell.
+            ' Switching off resets the grid's Standard base style and each radiator row's column-3
+            ' cell to Static.
             foglioRad.BaseStylesMap("Standard").StyleInfo.CellType = "Static"
+            For row As Integer = 1 To foglioRad.RowCount
+                If foglioRad.Item(row, 1).Tag <> "" Then
+                    foglioRad.Item(row, 3).CellType = "Static"
+                End If
+            Next
         End If
 
     End Sub
@@ -436,7 +443,12 @@ Partial Public Class ctrRisultati
 
                 ' Reads the editor's raw text, since the cell value may not be committed yet. The
                 ' same count is forced as PassoImposto, as in automatic assignment.
+                Err.Clear()
                 rad.numElementi = CType(foglioRad.CurrentCell.Renderer.ControlText, Integer)
+                If Err.Number <> 0 Then
+                    foglioRad.Item(row, 3).CellValue = rad.numElementi
+                    Exit Sub
+                End If
                 rad.PassoImposto = CType(rad.numElementi, Single)
                 rad.ImponiPasso = True
             End If
