@@ -212,10 +212,10 @@ Partial Public Class ctrRisultati
 
         For k As Integer = 5 To 18 ' 18
             foglioPann.ColStyles(k).CellValueType = GetType(Single)
-            If k = 5 Then
+            If k = 5 OrElse k = 15 Then
                 foglioPann.ColStyles(k).Format = "#,##0.00"
             Else
-                foglioPann.ColStyles(6).Format = "#,##0.0"
+                foglioPann.ColStyles(k).Format = "#,##0.0"
             End If
         Next
         foglioPann.ColStyles(19).CellValueType = GetType(String)
