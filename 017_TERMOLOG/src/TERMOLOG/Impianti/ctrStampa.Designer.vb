@@ -32,6 +32,7 @@ Partial Class ctrStampa
         Me.TextControl1 = New TXTextControl.TextControl()
         Me.ButtonBar1 = New TXTextControl.ButtonBar()
         Me.RulerBar2 = New TXTextControl.RulerBar()
+        Me.RulerBar1 = New TXTextControl.RulerBar()
         Me.StatusBar1 = New TXTextControl.StatusBar()
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
@@ -56,6 +57,7 @@ Partial Class ctrStampa
         '
         Me.SplitContainer1.Panel2.Controls.Add(Me.TextControl1)
         Me.SplitContainer1.Panel2.Controls.Add(Me.WebBrowser1)
+        Me.SplitContainer1.Panel2.Controls.Add(Me.RulerBar1)
         Me.SplitContainer1.Panel2.Controls.Add(Me.RulerBar2)
         Me.SplitContainer1.Panel2.Controls.Add(Me.ButtonBar1)
         Me.SplitContainer1.Panel2.Controls.Add(Me.StatusBar1)
@@ -108,7 +110,7 @@ Partial Class ctrStampa
         Me.TextControl1.Name = "TextControl1"
         Me.TextControl1.RulerBar = Me.RulerBar2
         Me.TextControl1.StatusBar = Me.StatusBar1
-        Me.TextControl1.VerticalRulerBar = Me.RulerBar2
+        Me.TextControl1.VerticalRulerBar = Me.RulerBar1
         '
         'ButtonBar1
         '
@@ -121,6 +123,12 @@ Partial Class ctrStampa
         Me.RulerBar2.Alignment = TXTextControl.RulerBarAlignment.Top
         resources.ApplyResources(Me.RulerBar2, "RulerBar2")
         Me.RulerBar2.Name = "RulerBar2"
+        '
+        'RulerBar1
+        '
+        Me.RulerBar1.Alignment = TXTextControl.RulerBarAlignment.Left
+        Me.RulerBar1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.RulerBar1.Name = "RulerBar1"
         '
         'StatusBar1
         '
@@ -159,6 +167,7 @@ Partial Class ctrStampa
     Friend WithEvents TextControl1 As TXTextControl.TextControl
     Friend WithEvents ButtonBar1 As TXTextControl.ButtonBar
     Friend WithEvents RulerBar2 As TXTextControl.RulerBar
+    Friend WithEvents RulerBar1 As TXTextControl.RulerBar
     Friend WithEvents StatusBar1 As TXTextControl.StatusBar
     Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
