@@ -38,14 +38,17 @@ Public Class ctrStampa
     End Sub
 
     ''' <summary>
-    ''' Before the selection moves, pending edits are written back to the loaded file in Word binary
-    ''' format. On Error Resume Next drops any save failure without telling anyone.
+    ''' Before the selection moves, pending edits are written back to the loaded file in the format
+    ''' of its extension. A save failure is reported to the user.
     ''' </summary>
     Private Sub AdvTree1_BeforeNodeSelect(sender As Object, e As AdvTreeNodeCancelEventArgs) Handles AdvTree1.BeforeNodeSelect
-        On Error Resume Next
-        If Modificato And pLastFile <> "" Then
-            TextControl1.Save(pLastFile, StreamType.MSWord)
-        End If
+        Try
+            If Modificato And pLastFile <> "" Then
+                SalvaSuFile(pLastFile)
+            End If
+        Catch ex As Exception
+            MsgBox("Impossibile salvare le modifiche: " & ex.Message, MsgBoxStyle.Exclamation, "Attenzione")
+        End Try
     End Sub
 
     Public Sub doKeyDown(sender As Object, e As KeyEventArgs)
@@ -61,7 +64,6 @@ Public Class ctrStampa
             Case Keys.Insert
 
         End Select
-        Modificato = True
     End Sub
 
     Private Sub InitForm()
@@ -145,6 +147,14 @@ Public Class ctrStampa
         nomefile = System.IO.Path.GetFileName(nomefile)
         Return nomefile
     End Function
+    Private Sub SalvaSuFile(nomeFile As String)
+        If nomeFile.ToLower.EndsWith(".pdf") Then Exit Sub
+        If nomeFile.ToLower.EndsWith(".docx") Then
+            TextControl1.Save(nomeFile, StreamType.WordprocessingML)
+        Else
+            TextControl1.Save(nomeFile, StreamType.MSWord)
+        End If
+    End Sub
     ''' <summary>
     ''' The editor is saved to pLastFile only when frmDocumento returns OK. Otherwise Modificato
     ''' stays set.
@@ -152,7 +162,7 @@ Public Class ctrStampa
     Public Sub Salva()
         Dim newfrm As New frmDocumento
         If newfrm.ShowDialog = Windows.Forms.DialogResult.OK Then
-            TextControl1.Save(pLastFile, StreamType.MSWord)
+            SalvaSuFile(pLastFile)
             Modificato = False
         End If
     End Sub
@@ -229,7 +239,12 @@ Public Class ctrStampa
             End If
             contatore += 1
         Loop While contatore <= 100
+        Err.Clear()
         stampaImpianto.Stampa(ClGlobal.impi, CALCOLI, ClGlobal.edificio, Path.Combine(Programma.Folder_Templates, "Relazione_Impianti.doc"), TextControl1, FolderTemp)
+        If Err.Number <> 0 Then
+            MsgBox("Errore nella generazione della relazione: " & Err.Description, MsgBoxStyle.Exclamation, "Attenzione")
+            Exit Sub
+        End If
         GestoreTxtControl.SalvaFile(TextControl1, newFile)
         ' The list is reloaded so the new report appears in it.
         New_Load()
@@ -252,20 +267,26 @@ Public Class ctrStampa
         Dim newfrm As New frmDocumento
         newfrm.Nome = EstraiNome(newfile)
         If newfrm.ShowDialog = Windows.Forms.DialogResult.OK Then
-            newfile = newfrm.Nome
+            newfile = Path.Combine(Path.GetDirectoryName(oldfile), newfrm.Nome)
             If newfile.ToLower <> oldfile.ToLower Then
                 If File.Exists(newfile) Then
                     If MsgBox("Esiste già un documento con questo nome. Vuoi rinominarlo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Attenzione") = MsgBoxResult.No Then
                         Exit Sub
                     End If
                 End If
-                ' The editor content is written under the new name. The old file is deleted only
+                ' The loaded document is written from the editor under the new name, any other is
+                ' copied. The old file is deleted only
                 ' once the new file exists, so a failed save keeps the original.
-                TextControl1.Save(newfile, StreamType.MSWord)
+                If oldfile = pLastFile AndAlso Not oldfile.ToLower.EndsWith(".pdf") Then
+                    SalvaSuFile(newfile)
+                Else
+                    File.Copy(oldfile, newfile, True)
+                End If
                 If File.Exists(newfile) Then
                     AdvTree1.SelectedNode.Text = newfrm.Nome
                     AdvTree1.SelectedNode.Tag = newfile
                     AdvTree1.SelectedNode.Name = Path.GetFileName(newfile)
+                    If oldfile = pLastFile Then pLastFile = newfile
                     File.Delete(oldfile)
                 End If
             End If
