@@ -13,7 +13,7 @@ Public Class ctrTabellaArchivio
 
 
     ''' <summary>
-    ''' Chooses the archive table; set it before calling New_Load, because Tabellone reads it there.
+    ''' Chooses the archive table; set it before calling New_Load, which hands it to the tree.
     ''' </summary>
     Property Tabella As e_TABELLA
 
@@ -21,18 +21,18 @@ Public Class ctrTabellaArchivio
         ' Keeps the detail panel hidden on every load, whatever the designer state.
         SplitContainer1.Panel2Collapsed = True
 
-        CtrAlberoProduttore1.Tabella = Me.Tabellone
+        CtrAlberoProduttore1.Tabella = Me.Tabella
         CtrAlberoProduttore1.New_Load(False)
     End Sub
 
     ''' <summary>
-    ''' Maps Tabella to the archive table name handed to the tree.
+    ''' Maps Tabella to the archive table name.
     ''' </summary>
     Private Function Tabellone() As String
         Select Case Tabella
             Case e_TABELLA.tubi : Return "TubiIdro"
 
-            Case Else
+            Case Else : Return Tabella.ToString
         End Select
 
     End Function
