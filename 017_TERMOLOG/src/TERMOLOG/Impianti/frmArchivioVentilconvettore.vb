@@ -207,7 +207,7 @@ Public Class frmArchivioVentilconvettore
         istanzaVentilo.Preferito = chkPreferito.Checked
         istanzaVentilo.Immagine = PictureBox2.Text
 
-        istanzaVentilo.writeOnDB(Nothing, False)
+        If istanzaVentilo.writeOnDB(Nothing, False) = 0 Then Return False
         ' Taking the id back here means a second save from this form updates the same record.
         p_Id = istanzaVentilo.idDB
 
@@ -355,6 +355,12 @@ Public Class frmArchivioVentilconvettore
             End If
         End If
 
+        If txtCosto.Text <> "" AndAlso Not IsNumeric(txtCosto.Text) Then
+            MsgBox("Inserire un valore numerico per il costo", MsgBoxStyle.Information, My.Resources.Attenzione0)
+            txtCosto.Focus()
+            Exit Function
+        End If
+
         If txtFilettatura.Text = "" Then
             txtFilettatura.Text = "-"
         End If
@@ -422,7 +428,11 @@ Public Class frmArchivioVentilconvettore
             MsgBox(My.Resources.Nessuna_immagine_da_modificare, MsgBoxStyle.Information, My.Resources.Attenzione0)
             Exit Sub
         Else
-            Dim processo As Process = Process.Start(PictureBox2.Text)
+            Dim percorso As String = PictureBox2.Text
+            If percorso.Contains("\") = False Then
+                percorso = IO.Path.Combine(Programma.Folder_ImmaginiPonti, percorso)
+            End If
+            Dim processo As Process = Process.Start(percorso)
             ' This blocks the form until the external program closes, so the preview reloads after
             ' the edits are done.
             processo.WaitForExit()
