@@ -40,6 +40,7 @@ Public Class frmCalcoloDispersioniLocali
     Dim pListaGUID As New List(Of String) ' ELENCO DEI CLASSE BASE DA ELIMINARE (CONMETRO O PANNELLO O RADIATORE)
     Dim pListaGUID_Grafica As New List(Of String) ' ELENCO DEI GUID IN GRAFICA CHE APPARTENGONO AI LOCALI ELIMINATI.
     Dim pLastGUID As String = ""
+    Dim pLocaliNuovi As New List(Of clLocaleImpianti) ' LOCALI AGGIUNTI CON NUOVO DA TOGLIERE SE SI ANNULLA
 
     Sub New(ByVal cartellaTemp As String, ByVal ImpiantoDaCalcolare As clImpianto2, ByVal lEdificio As TERMOLOG.Archivi.Edificio.Edificio, ByVal GUIDLivelloCorrente As String, Optional ByVal GUIDLOcale As String = "")
 
@@ -82,6 +83,7 @@ Public Class frmCalcoloDispersioniLocali
                 Me.BtnNuovo.PerformClick()
             Case Keys.Delete
                 Me.btnElimina.PerformClick()
+                e.Handled = True
         End Select
 
     End Sub
@@ -412,6 +414,7 @@ Public Class frmCalcoloDispersioniLocali
         GridLocali.Rows.InsertRange(GridLocali.RowCount, 1)
         ' The room enters pImpianto.collLocali at once, before OK is pressed.
         pImpianto.collLocali.Add(locale)
+        pLocaliNuovi.Add(locale)
         Me.LocaleInGriglia(GridLocali.RowCount - 1, locale, True, "")
         Me.GridLocali.CurrentCell.SetCurrentCellNoActivate(GridLocali.RowCount - 1, 3)
         Me.GridLocali.CurrentCell.Activate(GridLocali.RowCount - 1, 3, CType(64, Syncfusion.Windows.Forms.Grid.GridSetCurrentCellOptions))
@@ -811,6 +814,7 @@ Public Class frmCalcoloDispersioniLocali
 
         'nuove proprietà dall' inputbox (nome zona e nome locale)
         loc_imp.GUID = CStr(Me.GridLocali(riga, E_COL.LOCALE).Tag)
+        loc_imp.GUIDGrafica = CStr(Me.GridLocali(riga, 0).Tag)
         ' Works on a copy built from the row. The edited values reach the plant only through OK of
         ' this form.
         loc_imp.NomeLocale = IIf(Me.GridLocali(riga, E_COL.LOCALE).Text = "", "", Me.GridLocali(riga, E_COL.LOCALE).Text.Trim)
@@ -999,6 +1003,10 @@ Public Class frmCalcoloDispersioniLocali
             End If
         End If
 
+        For Each locNuovo As clLocaleImpianti In pLocaliNuovi
+            pImpianto.collLocali.Remove(locNuovo)
+        Next
+
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
 
@@ -1053,11 +1061,11 @@ Public Class frmCalcoloDispersioniLocali
         For j = 1 To Me.GridLocali.ColCount
             Me.GridLocali(riga, j).Text = Me.GridLocali(riga - 1, j).Text
         Next
-        ' A fresh GUID makes the copy a separate room on OK. The row-header tag below gives it the
-        ' same graphic GUID as the source.
+        ' A fresh GUID makes the copy a separate room on OK. The row-header tag below leaves it
+        ' without a graphic GUID, so the drawing stays with the source.
         Me.GridLocali(riga, E_COL.LOCALE).Tag = System.Guid.NewGuid.ToString
         Me.GridLocali(riga, E_COL.LOCALE).Text = "Copia di " & Me.GridLocali(riga, E_COL.LOCALE).Text
-        Me.GridLocali(riga, 0).Tag = Me.GridLocali(riga - 1, 0).Tag
+        Me.GridLocali(riga, 0).Tag = ""
         Me.GridLocali(riga, E_COL.LOCALE).BackgroundImage = Me.GridLocali(riga - 1, E_COL.LOCALE).BackgroundImage
 
         Me.GridLocali.CurrentCell.MoveDown()
@@ -1248,7 +1256,7 @@ Public Class frmCalcoloDispersioniLocali
 
             Id = CInt(gridTerminali(i, 1).Tag)
 
-            If Id > 0 Then
+            If Id >= 0 Then
 
                 PercCarico = 0
                 PercMagg = 0
@@ -1296,9 +1304,9 @@ Public Class frmCalcoloDispersioniLocali
         If fimportalocali.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             For Each loc As clLocaleImpianti In fimportalocali.CtrImporta1.locali
-                Me.GridLocali.RowCount += 1
-                ' Rows are appended at the end of the grid.
-                Call LocaleInGriglia(Me.GridLocali.RowCount, loc, True)
+                Me.GridLocali.Rows.InsertRange(Me.GridLocali.RowCount, 1)
+                ' Rows are inserted above the total row.
+                Call LocaleInGriglia(Me.GridLocali.RowCount - 1, loc, True)
             Next
 
         End If
