@@ -144,6 +144,10 @@ Partial Public Class frmDefaultGrafico
         'Controllo che le velocità minima e massima siano correttamente impostate
         If chkVelocita.Checked Then
             Dim vMin, vMax As Single
+            If Not IsNumeric(txtMin.Text) Then
+                MsgBox("Verifica della velocità del fluido: le velocità indicate non sono corrette", MsgBoxStyle.Information, My.Resources.Resources.ATTENZIONE)
+                Exit Sub
+            End If
             vMin = txtMin.Text
             vMax = txtMax.Text
             ' Min 2 with max 1 stops here, and nothing is saved.
