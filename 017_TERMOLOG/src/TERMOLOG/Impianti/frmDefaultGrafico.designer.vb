@@ -906,6 +906,7 @@ Namespace TERMOLOG.Impianti
             resources.ApplyResources(Me.txtT2, "txtT2")
             Me.txtT2.Name = "txtT2"
             Me.txtT2.PreventEnterBeep = True
+            Me.txtT2.ReadOnly = True
             '
             'txtColl
             '
