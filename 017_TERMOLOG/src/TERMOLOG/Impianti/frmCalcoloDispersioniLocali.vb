@@ -377,6 +377,7 @@ Public Class frmCalcoloDispersioniLocali
                     pImpianto.TempEsternaProgetto = imp.txtTProg.Text
                     pImpianto.Altezza = imp.txtTh.Text
                 End If
+                imp.Dispose()
             End If
         End If
 

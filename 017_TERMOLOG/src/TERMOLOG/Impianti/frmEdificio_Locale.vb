@@ -348,6 +348,7 @@ Public Class frmEdificio_Locale
             pImpianto.TempEsternaProgetto = frmN.txtTProg.Text
             txtTEsterna.Text = pImpianto.TempEsternaProgetto.ToString("0.0")
         End If
+        frmN.Dispose()
     End Sub
 
     Private Sub chkImportato_CheckedChanged(sender As Object, e As EventArgs) Handles chkImportato.CheckedChanged

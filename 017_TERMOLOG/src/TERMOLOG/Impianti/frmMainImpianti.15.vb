@@ -503,11 +503,13 @@ Partial Public Class frmMainImpianti
             ' Resume Next, invalid text leaves the previous value in place.
             Impianto.TempEsternaProgetto = Frm.txtTProg.Text
             Impianto.Altezza = Frm.txtTh.Text
+            Frm.Dispose()
             ' The value goes through a one-decimal string, so -5.27 comes back as -5.3.
             Return Impianto.TempEsternaProgetto.ToString("0.0")
         Else
             ' -1000 marks a cancelled dialog. Values are already stored in Impianto before
             ' returning.
+            Frm.Dispose()
             Return -1000
         End If
     End Function
