@@ -1237,15 +1237,25 @@ Public Class frmEmettitori
 
                 If colClicked = e_col.elementi And
                     colClickMeno16 < e_col.elementi Then
+                    If foglioRAD(i, 1).Tag = "" Then Continue For
+                    Dim rad As Archivi.clRadiatore = pImpianto.collOggetti.Find(foglioRAD(i, 1).Tag)
+                    If rad Is Nothing Then Continue For
                     ' Switches the displayed cell between "-" with the closed lock and 1 with the
-                    ' open lock. Only the grid cells change here.
+                    ' open lock, and updates the radiator to match.
                     If foglioRAD(i, e_col.elementi).ImageIndex = 0 Then
                         foglioRAD(i, e_col.elementi).Text = "-"
                         foglioRAD(i, e_col.elementi).ImageIndex = 1
+                        rad.numElementi = 1
+                        rad.ImponiPasso = False
                     Else
                         foglioRAD(i, e_col.elementi).Text = 1
                         foglioRAD(i, e_col.elementi).ImageIndex = 0
+                        rad.numElementi = 1
+                        rad.ImponiPasso = True
                     End If
+                    rad.PassoImposto = rad.numElementi
+                    rad.Larghezza = (rad.numElementi * rad.c)
+                    foglioRAD(i, e_col.L).Text = (rad.Larghezza).ToString("N0")
                 End If
             Next
             ' se la x era all'interno del filtro
