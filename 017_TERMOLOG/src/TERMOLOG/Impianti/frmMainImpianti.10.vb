@@ -151,7 +151,8 @@ Partial Public Class frmMainImpianti
 
     ''' <summary>
     ''' Saves unless skipSave is set, then empties the temporary working folder and refreshes
-    ''' caption and commands.
+    ''' caption and commands. When the save fails or is cancelled, it returns False and the
+    ''' folder is kept.
     ''' </summary>
     Private Function Impianto_ChiudiImpiantoCorrente(ByVal skipSave As Boolean) As Boolean
         On Error Resume Next
@@ -165,7 +166,7 @@ Partial Public Class frmMainImpianti
         ' folder into the project file.
         If skipSave = False Then
             'Salvo il progetto e torno indietro se non voglio salvare 
-            Dim c As Boolean = (Impianto_SalvaEComprimiImpianto(False, False) <> 0)
+            Dim c As Boolean = (Impianto_SalvaEComprimiImpianto(False, False) = MsgBoxResult.Yes)
             If c = False Then Return False
         End If
 
@@ -463,6 +464,8 @@ Partial Public Class frmMainImpianti
             End If
 
         End If
+
+        If NewFilethatHasToBeSaved <> "" Then File.Delete(NewFilethatHasToBeSaved)
 
         Return OK
 
