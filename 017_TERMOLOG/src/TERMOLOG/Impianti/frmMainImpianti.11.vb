@@ -19,6 +19,7 @@ Partial Public Class frmMainImpianti
         frm.NuovaSubito = ModifierKeys = Keys.Control
         frm.EsciDopoNuova = False
         frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
     End Sub
 
@@ -77,8 +78,10 @@ Partial Public Class frmMainImpianti
 #Region "Import/Export"
     Public Sub IO_ImportaDaRelazioneOCertificazione(Optional ByVal nomeFile As String = "")
         ' With On Error Resume Next, a failing statement does not stop the import: the next line
-        ' runs with whatever state the previous steps left. This holds for the extraction, the
-        ' loads and the temp-folder cleanup.
+        ' runs with whatever state the previous steps left. This holds for the temp-folder cleanup
+        ' and later steps; a failure in the extraction or in loading the drawing ends the import.
+        ' The project loader keeps an error of its own even for a valid project, so it is not
+        ' checked.
         On Error Resume Next
         controllaChiaveNelProgramma()
 
@@ -139,13 +142,16 @@ Partial Public Class frmMainImpianti
 
         ' The second argument is the extension including the dot, e.g. "C:\p\casa.RelX" gives
         ' ".RelX". Extraction goes to temp, not temp\input.
-        Strumenti.Zip.Decomprimi(di, Mid(nomeFile, InStrRev(nomeFile, ".")), nomeFile, False, False, Nothing)
+        Err.Clear()
+        If Not Strumenti.Zip.Decomprimi(di, Mid(nomeFile, InStrRev(nomeFile, ".")), nomeFile, False, False, Nothing) Then Err.Raise(vbObjectError, , "Non riesco a decomprimere " & nomeFile)
+        If IO_ImportazioneInterrotta(di, frmS) Then Exit Sub
 
         frmS.Text = My.Resources.Importazione_disegno_edificio
         frmS.Refresh()
         Application.DoEvents()
 
         Ig1.IO_CaricaFast(System.IO.Path.Combine(di, "ignew.xml"))
+        If IO_ImportazioneInterrotta(di, frmS) Then Exit Sub
         ' The thermal-bridge layers are hidden right after loading. The layer pass below hides
         ' them again by name.
         Ig1.pEdificio.Layers.Item3("PontiTermici_Orizzontali").Visibile = False
@@ -450,6 +456,18 @@ Partial Public Class frmMainImpianti
         If TABCalcolo IsNot RibbonControl2.SelectedRibbonTabItem Then TABCalcolo.RaiseClick()
     End Sub
 #End Region
+
+    Private Function IO_ImportazioneInterrotta(ByVal di As String, ByVal frmS As Strumenti.frmStatus) As Boolean
+        If Err.Number = 0 Then Return False
+        MsgBox(Err.Description, vbExclamation, "Attenzione")
+        Try
+            System.IO.Directory.Delete(di, True)
+        Catch
+        End Try
+        frmS.Dispose()
+        Application.DoEvents()
+        Return True
+    End Function
 
     Private Sub btnZoomTutto_Click(sender As Object, e As EventArgs) Handles btnImpianto_ZoomTutto.Click
         Ig1.Zoom_Tutto()
