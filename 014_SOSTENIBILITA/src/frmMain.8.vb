@@ -515,6 +515,7 @@ Partial Public Class frmMain
                 Dim Dlg As New TERMOLOG.Archivi.frmNote(TERMOLOG.Archivi.ClGlobal.folderTemp)
                 Dlg.LeRevisioni = ClGlobal.prog.Revisioni
                 Dlg.ShowDialog()
+                Dlg.Dispose()
                 ' Revisions are saved whatever the dialog returned.
                 ClGlobal.prog.Salva(False)
 

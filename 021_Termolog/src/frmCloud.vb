@@ -22,6 +22,7 @@ RIPROVA:
             Dim frmimp As New frmImpostazioniGenerali(frmImpostazioniGenerali.E_TAB.Cloud)
 
             frmimp.ShowDialog()
+            frmimp.Dispose()
             ' Reload the credentials so the retry uses the values just edited in the settings
             ' dialog.
             Call CtrCloud1.CaricaCredenziali()

@@ -512,6 +512,7 @@ Partial Public Class frmTermolog
         Dim f As New frmNote(FolderTemp)
         f.LeRevisioni = progettoCorrente.Revisioni
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
 

@@ -688,6 +688,7 @@ Partial Public Class frmMAIN
         Dim _note As New Archivi.frmNote(FolderTemp)
         _note.LeRevisioni = Archivi.ClGlobal.prog.Revisioni
         _note.ShowDialog()
+        _note.Dispose()
         Archivi.ClGlobal.prog.Salva(False)
     End Sub
 

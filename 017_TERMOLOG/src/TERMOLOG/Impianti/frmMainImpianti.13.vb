@@ -82,6 +82,7 @@ Partial Public Class frmMainImpianti
         impo.MostraCloud()
         If impo.ShowDialog = DialogResult.OK Then
         End If
+        impo.Dispose()
 
     End Sub
 
@@ -92,6 +93,7 @@ Partial Public Class frmMainImpianti
         impo.MostraCloud()
         If impo.ShowDialog = DialogResult.OK Then
         End If
+        impo.Dispose()
 
     End Sub
 
@@ -426,6 +428,7 @@ Partial Public Class frmMainImpianti
         Dim fRev As New frmNote(FolderTemp)
         fRev.LeRevisioni = Revisioni
         fRev.ShowDialog()
+        fRev.Dispose()
 
         Revisioni.Salva(FolderTemp)
 
