@@ -470,7 +470,7 @@ Partial Public Class frmMain
         On Error Resume Next
         Dim win As New frmOpzioniSnaps
         win.ModoCorrente = Ig1.Snap_GetId()
-        If win.ShowDialog Then
+        If win.ShowDialog = DialogResult.OK Then
             ' After the options dialog, the snap set is rebuilt and the active snap is chosen
             ' again for the current mode.
             ClGlobal.edificio.GliSnaps = New Snapss(True)

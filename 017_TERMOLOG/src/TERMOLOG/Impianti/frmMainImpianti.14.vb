@@ -29,7 +29,7 @@ Partial Public Class frmMainImpianti
         ' refreshes their check marks each time the menu opens.
         btnSnaps = clStrumenti.creaPulsante("Snap", "btnInvolucro_snap", My.Resources.snap_24, False, True, "Snap di aiuto al disegno", Me.RibbonBarImpianto_Seleziona, Nothing, Nothing)
         AddHandler btnSnaps.PopupShowing, AddressOf Snap_Prepara
-        DizioPulsanti.Add("btnInvolucro_snap", btnSnap)
+        DizioPulsanti.Add("btnInvolucro_snap", btnSnaps)
 
         ' Dictionary keys must match the names that Snap_Prepara looks up. A renamed key makes
         ' that lookup fail, and Resume Next then skips the line silently.
@@ -239,8 +239,8 @@ Partial Public Class frmMainImpianti
         Dim fFormOpzioni As New TERMOLOG.IG.frmOpzioniSnaps
 
         fFormOpzioni.ModoCorrente = Ig1.Snap_GetId
-        ' ShowDialog returns a DialogResult, and this If takes any non-zero result as True.
-        If fFormOpzioni.ShowDialog Then
+        ' ShowDialog returns a DialogResult, and only an OK result rebuilds the snap set.
+        If fFormOpzioni.ShowDialog = DialogResult.OK Then
             ClGlobal.edificio.GliSnaps = New Snapss(True)
             Ig1.Snap_SelezionaInBaseAlModo()
 
