@@ -81,9 +81,11 @@ Partial Public Class frmMainImpianti
             frm.Owner = Me
             frm.ShowDialog()
             ArmonizzaNomiLocali()
+            Ig1.pImpianto.Armonizza()
             Ig1.Aggiorna()
             Ig1.Edificio_AggiornaControlli()
         End If
+        frm.Dispose()
     End Sub
 
 
@@ -140,24 +142,24 @@ Partial Public Class frmMainImpianti
                     If Math.Abs(mB.Lambda - lambdaB) > 0.001 Then uguale = False
                     If Math.Abs(mB.Spessore - mB1.Spessore) > 0.001 Then uguale = False
                 End If
+            End If
 
-                ''verifica se è già presente un record con il nome usato
-                Dim lista As List(Of String) = clCollezioneOpache.GetListaNomi(Programma.Nome_db)
+            ''verifica se è già presente un record con il nome usato
+            Dim lista As List(Of String) = clCollezioneOpache.GetListaNomi(Programma.Nome_db)
 
-                If Not uguale Then
-                    '' svuota collezione strati e li aggiunge nuovamente
-                    Pavimento.Materiali.Clear()
-                    Dim Nuovonome$ = nome
-                    ' Tries " (1)" to " (100)" and keeps the first name not in the archive. If all
-                    ' 100 are taken, the original name is kept.
-                    For i = 1 To 100
-                        Nuovonome = nome & String.Format(" ({0})", i.ToString)
-                        If Not lista.Contains(Nuovonome) Then
-                            nome = Nuovonome
-                            Exit For
-                        End If
-                    Next i
-                End If
+            If Not uguale Then
+                '' svuota collezione strati e li aggiunge nuovamente
+                Pavimento.Materiali.Clear()
+                Dim Nuovonome$ = nome
+                ' Tries " (1)" to " (100)" and keeps the first name not in the archive. If all
+                ' 100 are taken, the original name is kept.
+                For i = 1 To 100
+                    Nuovonome = nome & String.Format(" ({0})", i.ToString)
+                    If Not lista.Contains(Nuovonome) Then
+                        nome = Nuovonome
+                        Exit For
+                    End If
+                Next i
             End If
         End If
 
@@ -368,10 +370,10 @@ Partial Public Class frmMainImpianti
             Materiale.Norma = "IMPIANTI"
             Materiale.MuA = MuA
             Materiale.MuU = MuU
-            Materiale.writeOnDB(Programma.Nome_db, False, False)
 
             Materiale.Visibile = True
             Materiale.Autore = Abilitazione.CodiceClienteStrong
+            Materiale.writeOnDB(Programma.Nome_db, False, False)
         End If
 
         Return Materiale
@@ -396,8 +398,8 @@ Partial Public Class frmMainImpianti
         If elementiDaAggiornare > 0 Then
             statusBar = New Strumenti.frmStatus
             statusBar.AnnullaAbilitato = False
-            ' One step per panel to convert, plus one. The second loop advances only for panels,
-            ' once each.
+            ' One step per panel to convert, plus one. The second loop advances once for each
+            ' panel converted.
             statusBar.Maximum = elementiDaAggiornare + 1
             statusBar.Show()
             Application.DoEvents()
@@ -437,14 +439,14 @@ Partial Public Class frmMainImpianti
                     Dim PaVSof = CreaPavimento(nome, u_sforante, mPav, mMas, mSot, pan.Profondità)
 
                     pan.idPaVSofCop = PaVSof.Id
+
+                    If Not (statusBar Is Nothing) Then
+                        statusBar.Avanza(1)
+                        Application.DoEvents()
+                    End If
                 Else
                     '' compatibilità
                     If pan.Profondità > 1 Then pan.Profondità /= 1000
-                End If
-
-                If Not (statusBar Is Nothing) Then
-                    statusBar.Avanza(1)
-                    Application.DoEvents()
                 End If
 
             End If
