@@ -129,7 +129,7 @@ Partial Public Class frmMainImpianti
 
 
         '---------------------------
-        Me.RibbonBarStampa_Strumenti.RecalcLayout()
+        Me.RibbonBarStampa_Stampa.RecalcLayout()
         ' The bars are laid out left to right, each starting where the previous one ends: with
         ' Strumenti 120 wide and Stampa 300 wide, Stampa goes at 120 and Last at 420.
         Me.RibbonBarStampa_Strumenti.Left = 0
