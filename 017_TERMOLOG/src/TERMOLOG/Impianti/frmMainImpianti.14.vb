@@ -432,6 +432,7 @@ Partial Public Class frmMainImpianti
             ' Keeps the drawing's panel depth equal to the value just stored on the system.
             Ig1.ProfPannello = Ig1.pImpianto.ProfonditaPannello
         End If
+        f.Dispose()
 
     End Sub
 

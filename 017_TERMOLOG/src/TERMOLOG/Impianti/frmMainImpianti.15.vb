@@ -97,6 +97,7 @@ Partial Public Class frmMainImpianti
         dlg.Impianto = Ig1.pImpianto
         dlg.CalcoloImpianto = Ig1.pCalcoliImpianto
         dlg.ShowDialog()
+        dlg.Dispose()
         Ig1.Aggiorna()
     End Sub
 

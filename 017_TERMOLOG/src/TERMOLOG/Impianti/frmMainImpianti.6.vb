@@ -31,6 +31,7 @@ Partial Public Class frmMainImpianti
             If Not frm.Struttura Is Nothing Then
                 Ig1.pImpianto.iddbPavimento = frm.Struttura.Id
             End If
+            frm.Dispose()
         End If
     End Sub
     Private Sub IG_Pannello_Area(sender As Object, e As EventArgs)
@@ -132,6 +133,7 @@ Partial Public Class frmMainImpianti
         c.CalcoloImpianto = Ig1.pCalcoliImpianto
         c.MostraDefault = True
         c.ShowDialog()
+        c.Dispose()
         ' Redraws whatever the dialog result, since the defaults may have changed emitter drawing.
         Ig1.Aggiorna(False)
 
@@ -293,7 +295,7 @@ Partial Public Class frmMainImpianti
         btnHelp_AssistenzaRemota.Image = Archivi.My.Resources.Team_Viewer_icon
         btnImpianto_Strumenti.Image = Archivi.My.Resources.modifica_disegno_24
         btnImpianto_Disegna_Ruota.Text = My.Resources.Ruota_elementi_selezionati
-        btnImpianto_Disegna_Specchia.Text = My.Resources.Ruota_elementi_selezionati
+        btnImpianto_Disegna_Specchia.Text = "Specchia gli elementi selezionati"
         btnImpianto_Disegno_Griglia.Text = My.Resources.Imposta_la_griglia_di_disegno0
         btnImpianto_Disegno_Orienta.Text = My.Resources.Orienta_il_disegno0
 
