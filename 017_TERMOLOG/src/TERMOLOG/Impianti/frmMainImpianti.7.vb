@@ -45,7 +45,7 @@ Partial Public Class frmMainImpianti
 
         ' Vetro alone gets an alpha of 16 and top-left alignment. All other tiles use the opaque
         ' color with middle-left alignment.
-        Formattazione.PreparaPiastrella(MetroTileItemVetro, Color.FromArgb(86, 133, 174, 16), ContentAlignment.TopLeft)
+        Formattazione.PreparaPiastrella(MetroTileItemVetro, Color.FromArgb(16, 86, 133, 174), ContentAlignment.TopLeft)
 
         Formattazione.PreparaPiastrella(MetroTileItemWeb, Color.FromArgb(86, 133, 174), ContentAlignment.MiddleLeft)
 
@@ -198,9 +198,8 @@ Partial Public Class frmMainImpianti
             ' -1, so the whole string is kept. For example, "C:\Progetti\Villa.imp" becomes
             ' "Villa.imp" here and "Villa" in the caption below.
             pStr = pStr.Substring(pStr.LastIndexOf("\") + 1)
-            ' The dot test runs on the full path, while the cut at the last dot runs on the
-            ' file-name part only.
-            If pNomeImpiantoCorrente.Contains(".") Then
+            ' The dot test and the cut at the last dot both run on the file-name part only.
+            If pStr.Contains(".") Then
                 Me.Text = IIf(AbilitazioneCache.Cache.AbilitatoImpianti(True) = False, Programma.NomeProgrammaLite("") & My.Resources._Versione_dimostrativa, Programma.NomeProgrammaLite("")) & My.Resources._modulo_IMPIANTI & pStr.Substring(0, pStr.LastIndexOf("."))
             Else
                 Me.Text = IIf(AbilitazioneCache.Cache.AbilitatoImpianti(True) = False, Programma.NomeProgrammaLite("") & My.Resources._Versione_dimostrativa, Programma.NomeProgrammaLite("")) & My.Resources._modulo_IMPIANTI & pStr
