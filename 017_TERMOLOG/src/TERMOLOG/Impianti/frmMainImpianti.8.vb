@@ -39,6 +39,8 @@ Partial Public Class frmMainImpianti
 
             'se ho scelto di cambiare solo le delle caldaie
             Dim i As Integer
+            Dim PrevTfGen(Ig1.pImpianto.collOggetti.Count) As Single
+            Dim PrevDeltaGen(Ig1.pImpianto.collOggetti.Count) As Single
 
             ' Generators take the scenario supply temperature and delta only when Scenario_SostGen
             ' is set. Otherwise they keep their own Tf and DeltaTemp while the plant-level values
@@ -48,6 +50,8 @@ Partial Public Class frmMainImpianti
                     If Ig1.pImpianto.collOggetti(i).isGeneratore Then
 
                         'uso le nuove
+                        PrevTfGen(i) = CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.Tf
+                        PrevDeltaGen(i) = CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.DeltaTemp
 
                         CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.Tf = Ig1.pImpianto.Scenario_TMandata
                         CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.DeltaTemp = Ig1.pImpianto.Scenario_DeltaT
@@ -96,8 +100,8 @@ Partial Public Class frmMainImpianti
                 ' them, so generators not touched by the scenario keep their own settings.
                 If Ig1.pImpianto.Scenario_SostGen Then
                     If Ig1.pImpianto.collOggetti(i).isGeneratore Then
-                        CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.Tf = PrevTMandata
-                        CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.DeltaTemp = PrevDeltaTMandata
+                        CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.Tf = PrevTfGen(i)
+                        CType(Ig1.pImpianto.collOggetti(i), clGeneratore).istanzaDisegno.DeltaTemp = PrevDeltaGen(i)
                     End If
                 End If
             Next
@@ -123,10 +127,12 @@ Partial Public Class frmMainImpianti
             ' The handler is removed after the modal dialog closes, so the results window keeps no
             ' reference to this form.
             RemoveHandler frmR.ricaricaMenùStampa, AddressOf ricaricaTreeViewStampa
+            frmR.Dispose()
 
             Statistica.Stat_Funzione(Statistica.E_STATISTICA.Impianti_Avvio, Abilitazione.EmailCliente, Abilitazione.CodiceClienteStrong, "CALC SCENARIO")
 
         End If
+        frmS.Dispose()
 
     End Sub
 
@@ -208,6 +214,7 @@ Partial Public Class frmMainImpianti
 
                         arrP = p.Passi.Split(";")
                         delta = 1000
+                        deltaOK = p.PassoImposto
                         For Each v As String In arrP
                             If v = "" Then Continue For
 
