@@ -53,10 +53,10 @@ Partial Public Class frmMainImpianti
 
     Private Function Impianto_Apri(Optional ByVal filename As String = "") As Boolean
 
-        ' With On Error Resume Next, any failing statement is skipped and execution continues. The
-        ' function only returns False at the explicit Return False points; otherwise it reaches
-        ' Return True.
-        On Error Resume Next
+        ' Any failing statement jumps to Errore: the error is shown, a new empty plant replaces the
+        ' half-loaded one and the function returns False. Otherwise it returns False only at the
+        ' explicit Return False points, and it reaches Return True.
+        On Error GoTo Errore
         '************************************************************************************************
         'VERIFICA ESPLICITA DELLA CHIAVE
         '************************************************************************************************
@@ -328,6 +328,11 @@ Partial Public Class frmMainImpianti
         End If
 
         Return True
+Errore:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Attenzione")
+        pNomeImpiantoCorrente = ""
+        Impianto_Nuovo()
+        Return False
 
     End Function
 
@@ -337,7 +342,7 @@ Partial Public Class frmMainImpianti
     ''' single read.
     ''' </summary>
     Private Sub AggiornaImpiantoDaArchivi()
-        On Error Resume Next
+        On Error GoTo Errore
 
 
         If MsgBox(My.Resources.String2, MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.ATTENZIONE) = MsgBoxResult.No Then
@@ -367,9 +372,9 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDB.Item(il1.idDB)
                     End If
-                    ' Unlike the pipes-only refresh, the copy here happens whatever the archive
-                    ' read returned.
-                    il1.CopiaDa(tuDB)
+                    ' As in the pipes-only refresh, the copy happens only when the archive
+                    ' record has a positive idDB.
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isCurva
                     Dim il1 As clCurva = Ig1.pImpianto.collOggetti(t)
@@ -381,7 +386,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBCurve.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isT
                     Dim il1 As clT = Ig1.pImpianto.collOggetti(t)
@@ -393,7 +398,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBT.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isUnaValvola
                     Dim il1 As clValvola = Ig1.pImpianto.collOggetti(t)
@@ -405,7 +410,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBVal.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isRubinetto
                     Dim il1 As clRubinetto = Ig1.pImpianto.collOggetti(t)
@@ -417,7 +422,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBrub.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isCollettore
                     Dim il1 As clCollettore = Ig1.pImpianto.collOggetti(t)
@@ -429,7 +434,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizionarioDB2.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isRadiatore
                     Dim il1 As clRadiatore = Ig1.pImpianto.collOggetti(t)
@@ -441,7 +446,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBRad.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isPannello
                     Dim il1 As clPannello = Ig1.pImpianto.collOggetti(t)
@@ -453,7 +458,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBPann.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
                 Case Ig1.pImpianto.collOggetti(t).isVentilConvettore
                     Dim il1 As clVentilconvettore = Ig1.pImpianto.collOggetti(t)
@@ -465,7 +470,7 @@ Partial Public Class frmMainImpianti
                     Else
                         tuDB = dizDBVenti.Item(il1.idDB)
                     End If
-                    il1.CopiaDa(tuDB)
+                    If tuDB.idDB > 0 Then il1.CopiaDa(tuDB)
 
             End Select
 
@@ -476,6 +481,9 @@ Partial Public Class frmMainImpianti
         ' Codes are recalculated once, after all components have been copied.
         Ig1.pImpianto.RicalcolaCodici()
         MsgBox(My.Resources.String1, MsgBoxStyle.Information, My.Resources.ATTENZIONE)
+        Exit Sub
+Errore:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.ATTENZIONE)
 
     End Sub
     ''' <summary>
