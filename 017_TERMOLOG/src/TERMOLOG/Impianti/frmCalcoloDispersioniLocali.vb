@@ -1180,8 +1180,8 @@ Public Class frmCalcoloDispersioniLocali
                 If LocaleRiscaldato = guidlocaleselezionato Then
                     Me.gridTerminali.RowCount += 1
                     Me.gridTerminali(Me.gridTerminali.RowCount, 1).Text = String.Format("{0} {1}", codice, descrizione)
-                    Me.gridTerminali(Me.gridTerminali.RowCount, 2).Text = PercCarico.ToString("0")
-                    Me.gridTerminali(Me.gridTerminali.RowCount, 3).Text = PercMagg.ToString("0")
+                    Me.gridTerminali(Me.gridTerminali.RowCount, 2).Text = CSng(PercCarico).ToString()
+                    Me.gridTerminali(Me.gridTerminali.RowCount, 3).Text = CSng(PercMagg).ToString()
                     ' The row tag keeps the index into ClGlobal.impi.collOggetti, so
                     ' RegistraRadiatori writes the shares back to the same object.
                     Me.gridTerminali(Me.gridTerminali.RowCount, 1).Tag = i

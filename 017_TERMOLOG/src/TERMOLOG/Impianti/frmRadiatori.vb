@@ -104,10 +104,10 @@ Public Class frmRadiatori
                         ' Row 0 is the header, so the first radiator lands on row 1.
                         gridRisultati.RowCount = gridRisultati.RowCount + 1
                         gridRisultati(gridRisultati.RowCount, 1).Text = .codice
-                        ' Values are shown rounded to whole numbers, and Registra writes the shown
-                        ' text back.
-                        gridRisultati(gridRisultati.RowCount, 2).Text = .Percentuale.ToString("0")
-                        gridRisultati(gridRisultati.RowCount, 3).Text = .Maggiorazione.ToString("0")
+                        ' Values are shown with their stored precision, and Registra writes the
+                        ' shown text back.
+                        gridRisultati(gridRisultati.RowCount, 2).Text = .Percentuale.ToString()
+                        gridRisultati(gridRisultati.RowCount, 3).Text = .Maggiorazione.ToString()
                         ' The Tag keeps the radiator's index in collOggetti so Registra can write
                         ' the edits back to the same object.
                         gridRisultati(gridRisultati.RowCount, 1).Tag = i
