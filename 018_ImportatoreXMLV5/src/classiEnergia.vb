@@ -228,8 +228,8 @@ Public Class fotovoltaico
     Public ReadOnly Property superficie As Double
         Get
             Dim x As Double = 0
-            ' pannelli must be set before superficie is read, because For Each over Nothing throws
-            ' NullReferenceException.
+            ' An unset pannelli counts as no panels and gives 0.
+            If pannelli Is Nothing Then Return x
             For Each p In pannelli
                 x += p.superficie
             Next
