@@ -19,11 +19,12 @@ Public Class importaEstesoV5
         Dim retVal As Boolean = True
         Try
             Dim serializer As New XmlSerializer(GetType(documento))
-            Dim reader As System.Xml.XmlReader = XmlReader.Create(nomefile)
+            Using reader As System.Xml.XmlReader = XmlReader.Create(nomefile)
 
             ' APEv5A2 is replaced only when deserialization completes. A partial read never
             ' reaches the field.
             APEv5A2 = CType(serializer.Deserialize(reader), documento)
+            End Using
         Catch ex As Exception
             'deserialize ha dato eccezione non posso utilizzare i dati
             retVal = False
@@ -48,7 +49,7 @@ Public Class importaEstesoV5
                 ' occurrence of the pattern, not only date elements. 0001-01-01 is the earliest
                 ' date DateTime can hold. XmlSerializer cannot read a date whose month or day is
                 ' zero.
-                testoXML = testoXML.Replace("0-00-00", "0001-01-01")
+                testoXML = testoXML.Replace("0000-00-00", "0001-01-01")
                 System.IO.File.WriteAllText(nuovoFIle, testoXML)
                 Return nuovoFIle
             Catch ex As Exception
