@@ -470,13 +470,13 @@ Public Class drawSquadratura
         End If
 
         'destra
-        p_TestoSottoDestra &= " BRALEREX® EpiX 5"
+        Dim testoSottoDx As String = p_TestoSottoDestra & " BRALEREX® EpiX 5"
         p = New D2DPoint(Ox + L, Oy + H, dpd)
         f = New StringFormat
         f.Alignment = StringAlignment.Far
         f.LineAlignment = StringAlignment.Near
-        If p_TestoSottoDestra <> "" Then
-            d = New D2DText(p_TestoSottoDestra, pFontSottoDestra, p, f, dpd)
+        If testoSottoDx <> "" Then
+            d = New D2DText(testoSottoDx, pFontSottoDestra, p, f, dpd)
             mShapes.Add(d)
         End If
 

@@ -150,18 +150,17 @@ Public Class frmAnteprima
                 mShapes.Add(dTesto)
             End If
 
-            ' The suffix is appended to the property itself, so the bottom-right text is never
-            ' empty and the mark is always drawn; calling DisegnaTesti twice on one instance
-            ' appends it twice.
-            TestoSottoDestra &= " TERMOLOG®"
+            ' The suffix is appended to a copy, so the bottom-right text is never empty and the
+            ' mark is always drawn once, however often DisegnaTesti runs on one instance.
+            Dim testoSottoDx As String = TestoSottoDestra & " TERMOLOG®"
             mPuntoIns = New XCAD2D.D2D.Entities.D2DPoint(Ox + L, Oy + H, mPattern)
             Sf = New StringFormat
             Sf.Alignment = StringAlignment.Far
             Sf.LineAlignment = StringAlignment.Near
 
-            If TestoSottoDestra <> "" Then
+            If testoSottoDx <> "" Then
 
-                dTesto = New XCAD2D.D2D.Entities.D2DText(TestoSottoDestra, Font, mPuntoIns, Sf, mPattern)
+                dTesto = New XCAD2D.D2D.Entities.D2DText(testoSottoDx, Font, mPuntoIns, Sf, mPattern)
                 mShapes.Add(dTesto)
             End If
 
