@@ -78,8 +78,10 @@ Partial Public Class ctrLeZone
                 MyReader.SetDelimiters(delimitatore)
                 Dim currentRow As String()
                 ' Loop through all fields in the file.
-                While Not MyReader.EndOfData
+                While MyReader IsNot Nothing AndAlso Not MyReader.EndOfData
+                    currentRow = Nothing
                     currentRow = MyReader.ReadFields()
+                    If currentRow Is Nothing Then Continue While
                     If currentRow.Length > griglia.ColCount Then griglia.ColCount = currentRow.Length
                     griglia.RowCount += 1
 

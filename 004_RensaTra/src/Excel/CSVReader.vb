@@ -28,9 +28,11 @@ Partial Public Class CSVReader
                     Next
                 End If
                 ' carico le righe dal file
-                While Not parser.EndOfData
+                While parser IsNot Nothing AndAlso Not parser.EndOfData
                     ' leggo riga
+                    riga = Nothing
                     riga = parser.ReadFields()
+                    If riga Is Nothing Then Continue While
                     ' aggiungo le colonne solo se non esistono e se non ho header
                     If Not header AndAlso table.Columns.Count = 0 Then
                         ' Without a header, the first data row fixes the column count. A later row

@@ -396,7 +396,7 @@ Public Class frmImportaRipartitoriContatori
                 Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(pNomeFile, System.Text.Encoding.Default)
                     MyReader.SetDelimiters(delimiter)
                     Dim currentRow As String()
-                    While Not MyReader.EndOfData
+                    While MyReader IsNot Nothing AndAlso Not MyReader.EndOfData
                         currentRow = Nothing
                         currentRow = MyReader.ReadFields
                         If currentRow Is Nothing Then Continue While

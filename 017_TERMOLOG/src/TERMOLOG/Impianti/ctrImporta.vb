@@ -66,8 +66,10 @@ Public Class ctrImporta
             ' Encoding.Default is the system ANSI code page.
             Using testo As New Microsoft.VisualBasic.FileIO.TextFieldParser(fileName, System.Text.Encoding.Default)
                 testo.SetDelimiters(delimitatore)
-                While Not testo.EndOfData()
+                While testo IsNot Nothing AndAlso Not testo.EndOfData()
+                    c = Nothing
                     c = testo.ReadFields()
+                    If c Is Nothing Then Continue While
                     foglio.RowCount += 1
                     ' ColCount is set by the first row and only grows after it, so the grid ends
                     ' with as many columns as the widest CSV row has.
