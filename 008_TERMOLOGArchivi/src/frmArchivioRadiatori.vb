@@ -116,7 +116,7 @@ Public Class frmArchivioRadiatori
     Private Sub btnElimina_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnElimina.Click
         On Error Resume Next
         If MsgBox(My.Resources.Vuoi_eliminare_l_elemento_corr, MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Resources.ATTENZIONE0) = MsgBoxResult.No Then Exit Sub
-        Call Elimina()
+        If clHelperDBSqlCE.Elimina(Nothing, "Caloriferi", p_Id) = 0 Then Exit Sub
         Me.Close()
     End Sub
 
@@ -148,7 +148,7 @@ Public Class frmArchivioRadiatori
         On Error Resume Next
         ' Width and height minus 1 keep the right and bottom edges of the border inside the
         ' visible area.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, Me.PictureBox2.ClientSize.Width - 1, Me.PictureBox2.ClientSize.Height - 1)
     End Sub
 
     Private Sub Picturebox2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
@@ -294,6 +294,11 @@ Public Class frmArchivioRadiatori
         If newModello = "" Then Exit Sub
         On Error Resume Next
         If controlliCampi() = False Then Exit Sub
+        Dim c As Integer = ClGlobal.controllaCaratteriVietati(Trim(newModello), False)
+        If c > 0 Then
+            MsgBox(My.Resources.Carattere_non_valido_alla_posi & c & My.Resources._del_modello, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+            Exit Sub
+        End If
         istanzaRad = New clRadiatore
         istanzaRad.pathDB = "" ' mettiamo ad "" la path per identificare che il record è da inserire!
         istanzaRad.Marca = Me.txtMarca.Text
@@ -453,6 +458,11 @@ Public Class frmArchivioRadiatori
                 Me.txtPeso.Focus()
                 Exit Function
             End If
+        End If
+        If Me.txtCosto.Text <> "" AndAlso Not IsNumeric(Me.txtCosto.Text) Then
+            MsgBox("Inserire un valore numerico per il costo", MsgBoxStyle.Information, My.Resources.Attenzione)
+            Me.txtCosto.Focus()
+            Exit Function
         End If
 
         If Me.txtFilettatura.Text = "" Then

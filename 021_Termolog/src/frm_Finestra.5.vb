@@ -301,8 +301,8 @@ Partial Public Class frm_Finestra
 
         On Error Resume Next
         e.Graphics.DrawRectangle(Pens.Silver, 0, 0, _
-                                 e.Graphics.VisibleClipBounds.Width - 1, _
-                                 e.Graphics.VisibleClipBounds.Height - 1)
+                                 pctImmagine.ClientSize.Width - 1, _
+                                 pctImmagine.ClientSize.Height - 1)
     End Sub
     Private Sub frm_Finestra_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         On Error Resume Next

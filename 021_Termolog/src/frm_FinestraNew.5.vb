@@ -339,7 +339,7 @@ Partial Public Class frm_FinestraNew
 
         On Error Resume Next
         ' One pixel is subtracted so the right and bottom edges fall inside the visible area.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, Me.pctImmagine.ClientSize.Width - 1, Me.pctImmagine.ClientSize.Height - 1)
 
     End Sub
     Private Sub frm_Finestra_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown

@@ -453,7 +453,7 @@ Partial Class frm_Precalcolate
     Private Sub pctImmagine_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pctImmagine.Paint
         On Error Resume Next
         ' Subtracting 1 keeps the right and bottom edges of the border inside the visible area.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, pctImmagine.ClientSize.Width - 1, pctImmagine.ClientSize.Height - 1)
     End Sub
 
     Private Sub pctImmagine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pctImmagine.Click

@@ -362,7 +362,7 @@ Partial Public Class frm_Progetta
         On Error Resume Next
 
         ' Subtracting 1 keeps the right and bottom edges inside the visible area.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, pctImmagine.ClientSize.Width - 1, pctImmagine.ClientSize.Height - 1)
 
     End Sub
 

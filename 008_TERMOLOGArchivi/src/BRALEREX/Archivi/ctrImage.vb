@@ -308,7 +308,7 @@ Public Class ctrImage
         On Error Resume Next
         ' This starts at y = -1, so the top edge falls outside and only the left, right and bottom
         ' lines show.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, -1, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, -1, pctImmagine.ClientSize.Width - 1, pctImmagine.ClientSize.Height - 1)
 
     End Sub
 End Class

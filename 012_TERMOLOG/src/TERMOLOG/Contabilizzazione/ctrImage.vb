@@ -238,7 +238,7 @@ Public Class ctrImage
         On Error Resume Next
         ' Starting at y = -1 puts the top edge outside the visible area, so only the left, right
         ' and bottom edges show. On a 100×80 area the rectangle runs from (0,-1) to (99,78).
-        e.Graphics.DrawRectangle(Pens.Silver, 0, -1, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, -1, pctImmagine.ClientSize.Width - 1, pctImmagine.ClientSize.Height - 1)
 
     End Sub
 

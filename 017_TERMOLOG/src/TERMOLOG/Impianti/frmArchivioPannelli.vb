@@ -192,7 +192,7 @@ Public Class frmArchivioPannelli
             Exit Sub
         End If
 
-        Call clHelperDBSqlCE.Elimina(Nothing, "Pannelli", CInt(p_Id))
+        If clHelperDBSqlCE.Elimina(Nothing, "Pannelli", CInt(p_Id)) = 0 Then Exit Sub
 
         Me.Close()
 
@@ -351,6 +351,7 @@ Public Class frmArchivioPannelli
         _clPannello.Materiale = cmbMateriale.Text
         _clPannello.Marca = txtMArca.Text
         _clPannello.Modello = nuovoModello
+        _clPannello.Costo = txtCosto.Text
         _clPannello.Capitolato = txtCapitolato.Text
         _clPannello.Immagine = CtrImage1.NomeImmagine
 
@@ -377,7 +378,7 @@ Public Class frmArchivioPannelli
     ''' <summary>
     ''' Checks run in order and stop at the first failure, which shows a message and focuses that
     ''' field. Exit Function leaves the result unassigned, so the function returns False; only the
-    ''' last line returns True. Brand, model and cost are not checked.
+    ''' last line returns True. Brand and model are not checked, and cost only when filled in.
     ''' </summary>
     Private Function controlliCampi() As Boolean
 
@@ -469,6 +470,11 @@ Public Class frmArchivioPannelli
             End If
 
         Next
+        If txtCosto.Text <> "" AndAlso Not IsNumeric(txtCosto.Text) Then
+            MsgBox("Inserire un valore numerico per il costo", MsgBoxStyle.Information, My.Resources.Attenzione0)
+            txtCosto.Focus()
+            Exit Function
+        End If
 
         Return True
 

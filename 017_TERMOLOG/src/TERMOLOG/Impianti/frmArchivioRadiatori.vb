@@ -122,7 +122,7 @@ Public Class frmArchivioRadiatori
             Exit Sub
         End If
         ' The form closes without setting DialogResult.
-        Archivi.clHelperDBSqlCE.Elimina(Nothing, "Caloriferi", CInt(p_Id))
+        If Archivi.clHelperDBSqlCE.Elimina(Nothing, "Caloriferi", CInt(p_Id)) = 0 Then Exit Sub
         Me.Close()
     End Sub
 
@@ -147,7 +147,7 @@ Public Class frmArchivioRadiatori
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox1.Paint
         ' The -1 keeps the right and bottom edges inside the area: a width of 100 draws x from 0
         ' to 99.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, PictureBox1.ClientSize.Width - 1, PictureBox1.ClientSize.Height - 1)
     End Sub
 
 #Region "Metodi personali"
@@ -305,6 +305,11 @@ Public Class frmArchivioRadiatori
         On Error Resume Next
         'controlli sui campi
         If Not controlliCampi() Then Exit Sub
+        Dim valoreDiRitorno As Integer = Archivi.ClGlobal.controllaCaratteriVietati(Trim(sNew), False)
+        If valoreDiRitorno > 0 Then
+            MsgBox(My.Resources.Carattere_non_valido_alla_posi & valoreDiRitorno & My.Resources._del_modello, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
+            Exit Sub
+        End If
 
         'creo un nuovo oggetto con i valori attuali e sostituisco il nome
         istanzaRad = New Archivi.clRadiatore()
@@ -313,7 +318,8 @@ Public Class frmArchivioRadiatori
         ' The new name goes into both model and type.
         istanzaRad.Modello = sNew
         istanzaRad.Tipo = sNew
-        ' Unlike Registra, Costo and Materiale are not assigned to the copy.
+        istanzaRad.Costo = txtCosto.Text
+        istanzaRad.Materiale = cmbMateriale.Text
         istanzaRad.a = txtA.Text
         istanzaRad.b = txtB.Text
         istanzaRad.c = txtC.Text
@@ -345,7 +351,7 @@ Public Class frmArchivioRadiatori
     ''' <remarks></remarks>
     Private Function controlliCampi() As Boolean
         ' Checks run top to bottom and stop at the first failing field, which gets the focus.
-        ' Numeric fields may be left empty, and txtCosto is not checked.
+        ' Numeric fields may be left empty, except txtCosto.
         On Error Resume Next
         'controlli sui campi
         Dim valoreDiRitorno As Integer
@@ -458,6 +464,11 @@ Public Class frmArchivioRadiatori
                 txtPeso.Focus()
                 Exit Function
             End If
+        End If
+        If Not IsNumeric(txtCosto.Text) Then
+            MsgBox("Inserire un valore numerico per il costo", MsgBoxStyle.Information, My.Resources.Attenzione0)
+            txtCosto.Focus()
+            Exit Function
         End If
         If txtFilettatura.Text = "" Then
             txtFilettatura.Text = "-"

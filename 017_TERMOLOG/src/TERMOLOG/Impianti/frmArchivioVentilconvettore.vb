@@ -448,7 +448,7 @@ Public Class frmArchivioVentilconvettore
         On Error Resume Next
         ' Width and height minus 1 keep the right and bottom edges inside the control. For a
         ' 100-pixel width the line runs from x 0 to x 99.
-        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, e.Graphics.VisibleClipBounds.Width - 1, e.Graphics.VisibleClipBounds.Height - 1)
+        e.Graphics.DrawRectangle(Pens.Silver, 0, 0, PictureBox2.ClientSize.Width - 1, PictureBox2.ClientSize.Height - 1)
     End Sub
 
     Private Sub Picturebox2_Click(sender As Object, e As System.EventArgs) Handles PictureBox2.Click
