@@ -81,7 +81,7 @@ Public Class frmView
             btnAnnulla.Visible = Value
         End Set
         Get
-            Return btnSeleziona.Visible
+            Return btnOK.Visible
         End Get
     End Property
 
@@ -183,6 +183,34 @@ Public Class frmView
             PanelMain.Controls.Add(ctrSel)
             ctrSel.Tabella = e
             ctrSel.New_Load(False)
+            Select Case pView
+                Case E_VIEW.GENERATORI
+                    ctrGeneratori = ctrSel
+                Case E_VIEW.TUBI
+                    ctrTubi = ctrSel
+                Case E_VIEW.CURVE
+                    ctrCurve = ctrSel
+                Case E_VIEW.RUBINETTI
+                    ctrRubinetti = ctrSel
+                Case E_VIEW.RADIATORI
+                    ctrRadiatori = ctrSel
+                Case E_VIEW.PANNELLO
+                    ctrPannelli = ctrSel
+                Case E_VIEW.VENTILOCONVETTORI
+                    ctrVentilConvettori = ctrSel
+                Case E_VIEW.COLLETTORI
+                    ctrCollettori = ctrSel
+                Case E_VIEW.RIPARTITORI
+                    ctrRipartitori = ctrSel
+                Case E_VIEW.T
+                    ctrTee = ctrSel
+                Case E_VIEW.VALVOLE
+                    ctrValvole = ctrSel
+                Case E_VIEW.VALVOLE_DETENTORI
+                    ctrDetentori = ctrSel
+                Case E_VIEW.VALVOLE_TERMOSTATICHE
+                    ctrTermostatiche = ctrSel
+            End Select
         End If
         ' The tree is raised so it covers any tree added to PanelMain earlier. btnNuovo belongs to
         ' the form, not to PanelMain, and the resize handler places it over PanelMain, so it is
@@ -657,7 +685,6 @@ Public Class frmView
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
         SelezionaElemento()
-        Me.Close()
     End Sub
 
     Private Sub btnAnnulla_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAnnulla.Click
