@@ -90,12 +90,12 @@ Partial Public Class frmMainImpianti
                     ' perdite must therefore hold at least as many entries as etichette. In demo
                     ' mode the columns are 10, 20, 30… by index, not the real values.
                     cs.Points.Add(i, IIf(VersioneDEMO, 10 * (i + 1), Math.Round(perdite(i), 3)))
-                    ' maxQ follows the real, unrounded values even in demo mode, so the Y axis is
-                    ' scaled from real data, not from the demo columns.
-                    maxQ = Math.Max(maxQ, perdite(i))
+                    ' maxQ follows the plotted values: the demo heights in demo mode, otherwise
+                    ' the real, unrounded values.
+                    maxQ = Math.Max(maxQ, If(VersioneDEMO, 10 * (i + 1), perdite(i)))
                 Else
                     cs.Points.Add(i, IIf(VersioneDEMO, 10 * (i + 1), Math.Round(portate(i), 3)))
-                    maxQ = Math.Max(maxQ, portate(i))
+                    maxQ = Math.Max(maxQ, If(VersioneDEMO, 10 * (i + 1), portate(i)))
                 End If
             Next
 
@@ -140,14 +140,12 @@ Partial Public Class frmMainImpianti
             grafico.Series(0).Style.Border.Color = Color.FromArgb(255, 204, 0)
             grafico.PrimaryYAxis.Range.Min = 0
 
-            If Not maxQ = Single.MinValue Then
-                ' Ten percent headroom leaves room for the value text above the tallest column.
-                ' For example, a maximum of 250 gives an axis maximum of 275.
-                grafico.PrimaryYAxis.Range.Max = maxQ * 1.1
-            End If
+            ' Ten percent headroom leaves room for the value text above the tallest column.
+            ' For example, a maximum of 250 gives an axis maximum of 275. If every value is 0,
+            ' the axis runs to 1.1.
+            grafico.PrimaryYAxis.Range.Max = If(maxQ > 0, maxQ, 1) * 1.1
 
-            ' This gives five equal Y steps, for example 275 / 5 = 55. If every value is 0, both
-            ' Max and Interval become 0.
+            ' This gives five equal Y steps, for example 275 / 5 = 55.
             grafico.PrimaryYAxis.Range.Interval = grafico.PrimaryYAxis.Range.Max / 5
             grafico.PrimaryYAxis.Format = "0.0"
             grafico.PrimaryXAxis.Format = "0.0"
@@ -161,6 +159,7 @@ Partial Public Class frmMainImpianti
             ' Pipes are tagged only after a successful draw. The else branch untags them instead.
             Ig1.pCalcoliImpianto.TaggaTubiCollettore(NCollezione)
         Else
+            grafico.Series.Clear()
             Ig1.pCalcoliImpianto.DeTaggaTubi()
         End If
         grafico.Visible = True
@@ -696,7 +695,10 @@ Partial Public Class frmMainImpianti
                     End If
                     ' domanda.txt is always rewritten with the full ticket text, never appended
                     ' to.
+                    Err.Clear()
                     System.IO.File.WriteAllText(pathDomanda, f.TestoCompleto)
+                    ' The called routines below keep their own errors, so only this write is told.
+                    If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, My.Resources.Attenzione0)
                     Supporto.FotografaSchermo(Me.Handle, "IMPIANTI", True, "")
                     ' The save runs before packaging, so the archive picks up the current state of
                     ' the file on disk.

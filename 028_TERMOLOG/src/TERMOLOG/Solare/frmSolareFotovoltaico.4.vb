@@ -581,7 +581,7 @@ Partial Public Class frmSolareFotovoltaico
 
         If e.KeyCode = Keys.Enter Then
             Dim frm As New Strumenti.frmSearchForHelp
-            frm.Indirizzo = "http://www.produttore.example/cerca_faq.aspx?p=termolog&q=" & txtSearchForHelp.Text
+            frm.Indirizzo = "http://www.produttore.example/cerca_faq.aspx?p=termolog&q=" & Uri.EscapeDataString(txtSearchForHelp.Text)
             frm.Show()
         End If
 
