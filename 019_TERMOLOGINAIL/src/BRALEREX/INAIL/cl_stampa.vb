@@ -142,6 +142,8 @@ Public Class cl_stampa
                 System.Diagnostics.Process.Start(Path.Remove(InStrRev(Path, "\")) & "inail.pdf")
             End If
 
+        Else
+            frmstatus.Close()
         End If
     End Sub
 
@@ -309,7 +311,7 @@ Public Class cl_stampa
         Dim idvaso As Integer = 1
         For Each ele In p04
             If ele("P04_selVaso") = "002" Then
-                Dim prodotto = CDbl(ele("P04_VC_PresPT")) * CDbl(ele("P04_VC_CapTot"))
+                Dim prodotto = Val(ele("P04_VC_PresPT").Replace(",", ".")) * Val(ele("P04_VC_CapTot").Replace(",", "."))
                 ' The category comes from the product of the two values. Below 50 the vessel is
                 ' not listed; from 50 it is I, from 200 II, from 1000 or with capacity over 750
                 ' III, and from 3000 IV. Example: 3 × 100 = 300 gives II, while 0.5 × 800 = 400
@@ -317,7 +319,7 @@ Public Class cl_stampa
                 If prodotto >= 50 Then
                     Dim cat As String = "I"
                     If prodotto >= 200 Then cat = "II"
-                    If prodotto >= 1000 Or CDbl(ele("P04_VC_CapTot")) > 750 Then cat = "III"
+                    If prodotto >= 1000 Or Val(ele("P04_VC_CapTot").Replace(",", ".")) > 750 Then cat = "III"
                     If prodotto >= 3000 Then cat = "IV"
 
                     diz(0).Add("P06Fab" & Format(idvaso, "00"), ele("P04_VC_Fabbricante"))
@@ -333,11 +335,11 @@ Public Class cl_stampa
         Next
 
         For Each ele In p05
-            Dim prodotto = CDbl(ele("P05_PresTarga")) * CDbl(ele("P05_Cap_Vasi"))
+            Dim prodotto = Val(ele("P05_PresTarga").Replace(",", ".")) * Val(ele("P05_Cap_Vasi").Replace(",", "."))
             If prodotto >= 50 Then
                 Dim cat As String = "I"
                 If prodotto >= 200 Then cat = "II"
-                If prodotto >= 1000 Or CDbl(ele("P05_Cap_Vasi")) > 750 Then cat = "III"
+                If prodotto >= 1000 Or Val(ele("P05_Cap_Vasi").Replace(",", ".")) > 750 Then cat = "III"
                 If prodotto >= 3000 Then cat = "IV"
 
 
@@ -681,43 +683,43 @@ Public Class cl_stampa
                     value = Left(value, Len(value) - 2)
                 ElseIf value.EndsWith("_10") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 10
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_11") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 11
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_12") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 12
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_13") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 13
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_14") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 14
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_15") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 15
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_16") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 16
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_17") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 17
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_18") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 18
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_19") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 19
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_20") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 20
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_21") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 21
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 ElseIf value.EndsWith("_22") Then
                     indicearray = (numero_elemento - 1) * moltiplicatore + 22
-                    value = Left(value, Len(value) - 2)
+                    value = Left(value, Len(value) - 3)
                 Else
                     If vecchioelemento Then indicearray = (numero_elemento - 1) * moltiplicatore
 
