@@ -46,7 +46,7 @@ Public Class DatiGenerali_PerStampa
         _json = progetto_da_termopad.ReadTable("P03")
         ' Empty, "null" or non-JSON text leaves P03 as it was. A single object is wrapped so it
         ' still reads as a one-row list, e.g. {"k":"v"} becomes [{"k":"v"}].
-        If Not _json Is Nothing AndAlso _json <> "" And _json <> "null" And (_json.StartsWith("{") Or _json.StartsWith("[")) Then
+        If Not _json Is Nothing AndAlso _json <> "" AndAlso _json <> "null" AndAlso (_json.StartsWith("{") Or _json.StartsWith("[")) Then
             If _json.StartsWith("{") Then
                 _json = "[" & _json & "]"
             End If
@@ -90,8 +90,9 @@ Public Class DatiGenerali_PerStampa
     ' Does the print
     Public Sub Stampa()
 
-        ' Any failing statement, such as a missing key or an empty list, is skipped and the loop
-        ' goes on, so Dispose is still reached.
+        ' A failing field statement, such as a missing key or an empty list, is skipped and the loop
+        ' goes on, so Dispose is still reached. Errors in loading the template or saving the DOC
+        ' are raised after Dispose.
         On Error Resume Next
         Dim _json As String
 
@@ -135,7 +136,9 @@ Public Class DatiGenerali_PerStampa
         TxC.CreateControl()
 
         ' Carica il template
+        Err.Clear()
         StampaGenerica.CaricaFile(TxC, _nomeTemplate, False)
+        Dim erroreFile As Exception = Err.GetException()
 
         ' Scorre i TextField del template
         For Each tf As ApplicationField In TxC.ApplicationFields
@@ -239,11 +242,11 @@ Public Class DatiGenerali_PerStampa
                                 StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 2, arg_Nominativi(jj))
                                 TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
 
-                                ' Powers come from P03 row jj + i. For i = 0 and "G1,G2", that
-                                ' means P03(0) and P03(1).
-                                StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 3, Val(Me.P03(jj + i).Item("P03_PotUtile01")))
+                                ' Powers come from the P03 row the reference names, 1-based: for
+                                ' "1,3" that means P03(0) and P03(2).
+                                StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 3, Val(Me.P03(Val(arg_Nominativi(jj)) - 1).Item("P03_PotUtile01")))
                                 TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
-                                StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 4, Val(Me.P03(jj + i).Item("P03_PotFoc01")))
+                                StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 4, Val(Me.P03(Val(arg_Nominativi(jj)) - 1).Item("P03_PotFoc01")))
                                 TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                                 rowScorrimento = rowScorrimento + 1
 
@@ -254,11 +257,10 @@ Public Class DatiGenerali_PerStampa
                             TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 2, Me.P04(i).Item("P04_Rif_Gen"))
                             TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
-                            ' With a single reference, the powers come from the P03 row with the
-                            ' same index as the P04 row.
-                            StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 3, Val(Me.P03(i).Item("P03_PotUtile01")))
+                            ' With a single reference, the powers come from the P03 row it names.
+                            StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 3, Val(Me.P03(Val(Me.P04(i).Item("P04_Rif_Gen")) - 1).Item("P03_PotUtile01")))
                             TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
-                            StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 4, Val(Me.P03(i).Item("P03_PotFoc01")))
+                            StampaGenerica.ScriviCella_TabelleVariabili(TxC, T1, rowScorrimento, 4, Val(Me.P03(Val(Me.P04(i).Item("P04_Rif_Gen")) - 1).Item("P03_PotFoc01")))
                             TxC.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             rowScorrimento = rowScorrimento + 1
                         End If
@@ -272,9 +274,16 @@ Public Class DatiGenerali_PerStampa
         StampaGenerica.Aggiungi_Intestazione_PieDiPagina(TxC, True, "")
 
         ' Salva DOC
+        Err.Clear()
         StampaGenerica.SalvaDOC(TxC, Me._nomeFileFinale)
+        If erroreFile Is Nothing Then erroreFile = Err.GetException()
 
         TxC.Dispose()
+
+        If erroreFile IsNot Nothing Then
+            On Error GoTo 0
+            Throw erroreFile
+        End If
 
     End Sub
 
