@@ -41,7 +41,10 @@ Public Class UcEditInail
                 Return False
             End If
             Me.ReadCampiFromControllo()
-            ufficio.WriteOnDB(nomeDB)
+            If Not ufficio.WriteOnDB(nomeDB) Then
+                MsgBox("Il salvataggio non è riuscito", MsgBoxStyle.Exclamation, My.Resources.Attenzione)
+                Return False
+            End If
             ' An Id still 0 after the write is passed to the base as -1.
             Me.IDElemento = IIf(ufficio.Id = 0, -1, ufficio.Id)
             Return MyBase.Salva()

@@ -57,17 +57,17 @@ Namespace Elementi
                 Programma = row("Programma")
                 RicavatoDa = row("RicavatoDa")
                 Preferito = row("Preferito")
-                Note = row("Note")
+                Note = IIf(row.IsNull("Note"), "", row("Note"))
                 Return True
             Catch ex As Exception
                 LogWriter.Log.WriteException(ex)
-                Return True
+                Return False
             End Try
 
         End Function
 
         Public Function WriteOnDB(nomeDB As String) As Boolean
-            On Error Resume Next
+            On Error GoTo Errore
             ' Without the database file nothing is written and False is returned.
             If Not File.Exists(nomeDB) Then Return False
             ' Taken before the insert, since InsertNew replaces Id with the new key.
@@ -93,7 +93,7 @@ Namespace Elementi
                     .Item("@Bloccato").Value = Bloccato
                     .Item("@Programma").Value = Strumenti.Programma.ProgressivoProgramma()
                     .Item("@Preferito").Value = Preferito
-                    .Item("@Note").Value = Nothing
+                    .Item("@Note").Value = Note
                     .Item("@Immagine").Value = Nothing
                     '---
 
@@ -115,6 +115,9 @@ Namespace Elementi
                 End With
             End Using
             Return True
+Errore:
+            LogWriter.Log.WriteException(Err.GetException())
+            Return False
         End Function
 
         Public Function GetNomeProvincia(nomeDB As String) As String
