@@ -283,8 +283,9 @@ Public Class P01
     Public Sub Mostra()
         On Error Resume Next
         If IsNothing(dati) Then dati = New Dictionary(Of String, String)
-        ' Assigning a name, surname, firm or town can fire a TextChanged lookup that refills the
-        ' neighbouring boxes from the archive. The keys are assigned in an order where each
+        ' Assigning a name, surname or town can fire a TextChanged lookup that refills the
+        ' neighbouring boxes from the archive. The firm lookup is detached while the firm is
+        ' assigned. The keys are assigned in an order where each
         ' related field comes after its trigger, so the stored values written later win over the
         ' archive ones.
         If dati.ContainsKey("P01_Nome_Pratica") Then
@@ -355,11 +356,13 @@ Public Class P01
         Else
             Me.P01_Ric_piva.Text = ""
         End If
+        RemoveHandler P01_Ric_ditta.TextChanged, AddressOf P01_Ric_ditta_TextChanged
         If dati.ContainsKey("P01_Ric_ditta") Then
             Me.P01_Ric_ditta.Text = dati("P01_Ric_ditta")
         Else
             Me.P01_Ric_ditta.Text = ""
         End If
+        AddHandler P01_Ric_ditta.TextChanged, AddressOf P01_Ric_ditta_TextChanged
 
         If dati.ContainsKey("P01_Ric_comune") Then
             Me.P01_Ric_comune.Text = dati("P01_Ric_comune")
@@ -444,14 +447,15 @@ Public Class P01
         End If
 
         ' Reverses the saved year-month-day. For example, "2024-03-25" becomes "25/03/2024". An
-        ' empty stored date leaves the picker as it is. Only a missing key clears it.
+        ' empty stored date or a missing key clears it.
         If dati.ContainsKey("P01_Firma_data") Then
             If dati("P01_Firma_data") <> "" Then
                 Dim elements() As String = dati("P01_Firma_data").Split("-")
                 If elements.Length = 3 Then
                     Me.P01_Firma_data.Text = elements(2) & "/" & elements(1) & "/" & elements(0)
                 End If
-
+            Else
+                Me.P01_Firma_data.Text = ""
             End If
         Else
             Me.P01_Firma_data.Text = ""
@@ -825,6 +829,7 @@ Public Class P01
                     ' example, "01234567890" becomes piva, while a code with letters becomes cf.
                     If Me.P01_Utente_piva.Text <> "" Then
                         If IsNumeric(Me.P01_Utente_piva.Text) Then
+                            a.Impresa = True
                             a.piva = Me.P01_Utente_piva.Text
                             a.indirizzo_studio = Me.P01_Utente_via.Text
                             a.citta_studio = Me.P01_Utente_comune.Text
@@ -853,12 +858,13 @@ Public Class P01
                     a.indirizzo_abitazione = Me.P01_Ric_via.Text
 
                     a.RagioneSociale = Me.P01_Ric_ditta.Text
-                    ' The requester is marked as a firm only when the firm box is not empty. The
-                    ' user record never sets this flag.
+                    ' The requester is marked as a firm when the firm box is not empty or the
+                    ' code is numeric. The user record sets this flag only for a numeric code.
                     a.Impresa = a.RagioneSociale <> ""
 
                     If Me.P01_Ric_piva.Text <> "" Then
                         If IsNumeric(Me.P01_Ric_piva.Text) Then
+                            a.Impresa = True
                             a.piva = Me.P01_Ric_piva.Text
                             a.indirizzo_studio = Me.P01_Ric_via.Text
                             a.citta_studio = Me.P01_Ric_comune.Text
