@@ -842,7 +842,7 @@ Public Class P01
 
                     End If
 
-                    a.WriteOnDBSqlce()
+                    If Not a.WriteOnDBSqlce() Then MessageBox.Show("Salvataggio non riuscito.", "Salvataggio anagrafica", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
                     RaiseEvent RefreshAnagrafica(Me, New EventArgs)
                 End If
 
@@ -877,7 +877,7 @@ Public Class P01
 
                     End If
 
-                    a.WriteOnDBSqlce()
+                    If Not a.WriteOnDBSqlce() Then MessageBox.Show("Salvataggio non riuscito.", "Salvataggio anagrafica", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
                     RaiseEvent RefreshAnagrafica(Me, New EventArgs)
                 End If
 

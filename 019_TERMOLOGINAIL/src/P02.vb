@@ -486,7 +486,7 @@ Public Class P02
     ''' office fields.
     ''' </summary>
     Private Sub btnSalvaInstallatore_Click(sender As Object, e As EventArgs) Handles btnSalvaInstallatore.Click, btnSalvaProgettista.Click
-        On Error Resume Next
+        On Error GoTo ErroreSalvataggio
         Select Case True
             Case sender Is btnSalvaInstallatore
                 If P02_Ins_ditta.Text.Trim <> "" Then
@@ -504,7 +504,7 @@ Public Class P02
                     anagrafica.cap_studio = P02_Ins_cap.Text
                     anagrafica.prov_studio = P02_Ins_prov.Text
                     anagrafica.indirizzo_studio = P02_Ins_via.Text
-                    anagrafica.WriteOnDBSqlce()
+                    If Not anagrafica.WriteOnDBSqlce() Then MessageBox.Show("Salvataggio non riuscito.", "Salvataggio anagrafica", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
 
                     ' Raised only after the write, so listeners reload lists that already contain
                     ' the new contact.
@@ -527,11 +527,13 @@ Public Class P02
                     anagrafica.cap_studio = P02_Prog_cap.Text
                     anagrafica.prov_studio = P02_Prog_prov.Text
                     anagrafica.indirizzo_studio = P02_Prog_via.Text
-                    anagrafica.WriteOnDBSqlce()
+                    If Not anagrafica.WriteOnDBSqlce() Then MessageBox.Show("Salvataggio non riuscito.", "Salvataggio anagrafica", MessageBoxButtons.OK, MessageBoxIcon.Error) : Exit Sub
                     RaiseEvent RefreshAnagrafica(Me, New System.EventArgs())
                 End If
         End Select
-
+        Exit Sub
+ErroreSalvataggio:
+        MessageBox.Show(Err.Description, "Salvataggio anagrafica", MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     ''' <summary>
