@@ -339,10 +339,10 @@ Public Class P03
 
         End Select
 
-        ' "N2" follows the current culture, so the decimal separator may be a comma, which Mostra
+        ' "F2" follows the current culture, so the decimal separator may be a comma, which Mostra
         ' turns back into a point.
-        P03_PotFoc01.Text = Generatore.Dati100.Portata1.ToString("N2")
-        P03_PotUtile01.Text = Generatore.PotenzaTarga.ToString("N2")
+        P03_PotFoc01.Text = Generatore.Dati100.Portata1.ToString("F2")
+        P03_PotUtile01.Text = Generatore.PotenzaTarga.ToString("F2")
 
     End Sub
 
