@@ -21,6 +21,7 @@ Partial Public Class P04
 
         dP09 = leggiTabella("P03", 0, conta)     'leggo la prima tabella
         Dim buf_dPgn As Double = 0
+        Dim primo As Boolean = True
         selVaso = dP09.Item("P03_selVaso")
         For i As Integer = 0 To selez.Length - 1
             ' If one generator page is missing a key, only that entry is skipped and the loop goes
@@ -34,12 +35,13 @@ Partial Public Class P04
                     Dim dP08 As Dictionary(Of String, String) = leggiTabella("P03", selez(i) - 1, -1)
                     potTot = potTot + Val(dP08.Item("P03_PotUtile01").Replace(",", "."))
                     Dim dfp As Double = Val(dP08.Item("P03_PresFab01").Replace(",", "."))
-                    ' The first entry fixes pFab, the pressure stored as P04_dPgn. buf_dPgn keeps
+                    ' The first valid entry fixes pFab, the pressure stored as P04_dPgn. buf_dPgn keeps
                     ' the lowest pressure among the selected generators. For "1,3" with pressures
                     ' 5 and 3, pFab is 5 and buf_dPgn is 3.
-                    If i = 0 Then
+                    If primo Then
                         pFab = dfp
                         buf_dPgn = dfp
+                        primo = False
 
                     Else
                         If dfp < buf_dPgn Then
