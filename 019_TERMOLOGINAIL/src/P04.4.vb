@@ -284,6 +284,7 @@ Partial Public Class P04
         If fVT.premutoOk Then
             Mostra()
         End If
+        fVT.Dispose()
     End Sub
 
     Private Sub ButCalcTuboCar_Click(sender As Object, e As EventArgs) Handles ButCalcTuboCar.Click
@@ -293,6 +294,7 @@ Partial Public Class P04
         If fVT.premutoOk Then
             Mostra()
         End If
+        fVT.Dispose()
     End Sub
 
     Private Sub ButtonX2_Click(sender As Object, e As EventArgs) Handles ButtonX2.Click
@@ -302,6 +304,7 @@ Partial Public Class P04
         If fVT.premutoOk Then
             Mostra()
         End If
+        fVT.Dispose()
     End Sub
 
     Private Sub ButtonX1_Click(sender As Object, e As EventArgs) Handles ButtonX1.Click
@@ -313,6 +316,7 @@ Partial Public Class P04
             dati = fVT.dati
             Mostra()
         End If
+        fVT.Dispose()
     End Sub
 
     Private Sub ButtonX5_Click(sender As Object, e As EventArgs) Handles ButtonX5.Click
@@ -322,6 +326,7 @@ Partial Public Class P04
         If fVT.premutoOk Then
             Mostra()
         End If
+        fVT.Dispose()
     End Sub
 
     Private Sub P04_sels_DPProtliv_SelectedIndexChanged(sender As Object, e As EventArgs) Handles P04_sels_DPProtliv.SelectedIndexChanged

@@ -930,6 +930,7 @@ Public Class P05
             'inserisco i dati dalla scheda, nella videata
             Mostra()
         End If
+        scheda.Dispose()
 
     End Sub
 
