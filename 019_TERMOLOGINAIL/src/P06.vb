@@ -71,13 +71,15 @@ Public Class P06
         End If
 
         ' Turns the stored year-month-day back into day/month/year, e.g. 2024-03-07 becomes
-        ' 07/03/2024. A stored empty value leaves the picker unchanged.
+        ' 07/03/2024. A stored empty value clears the picker.
         If dati.ContainsKey("P06_dataEsisto") Then
             If dati("P06_dataEsisto") <> "" Then
                 Dim vet11 As String() = dati("P06_dataEsisto").Split("-")
                 If vet11.Length = 3 Then
                     Me.P06_dataEsisto.Text = vet11(2) + "/" + vet11(1) + "/" + vet11(0)
                 End If
+            Else
+                Me.P06_dataEsisto.Text = ""
             End If
         Else
             Me.P06_dataEsisto.Text = ""
@@ -126,6 +128,8 @@ Public Class P06
                 If vet11.Length = 3 Then
                     Me.P06_Data.Text = vet11(2) + "/" + vet11(1) + "/" + vet11(0)
                 End If
+            Else
+                Me.P06_Data.Text = ""
             End If
         Else
             Me.P06_Data.Text = ""
