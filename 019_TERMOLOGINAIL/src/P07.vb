@@ -89,9 +89,9 @@ Public Class P07
         If dati.ContainsKey("P07_chk14") Then P07_chk14.Checked = dati("P07_chk14") Else P07_chk14.Checked = False
         If dati.ContainsKey("P07_chk15") Then P07_chk15.Checked = dati("P07_chk15") Else P07_chk15.Checked = False
         If dati.ContainsKey("P07_chk16") Then P07_chk16.Checked = dati("P07_chk16") Else P07_chk16.Checked = False
-        ' If the key is present but empty or not in three parts, the picker keeps its current
-        ' value; only a missing key clears it.
+        ' If the key is missing, empty or not in three parts, the picker is cleared.
         If dati.ContainsKey("P07_Data") Then
+            P07_Data.Text = ""
             If dati("P07_Data") <> "" Then
                 Dim ris() As String = dati("P07_Data").Split("-")
                 If ris.Length = 3 Then P07_Data.Text = ris(2) & "/" & ris(1) & "/" & ris(0)
