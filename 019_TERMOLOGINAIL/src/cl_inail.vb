@@ -182,8 +182,8 @@ Partial Public Class cl_inail
 
     ''' <summary>
     ''' Writes into the database of the folder passed in, which may differ from p_foldertemp.
-    ''' Returns False only for an empty path. Insert errors are caught and kept in risposta, and
-    ''' True is returned anyway.
+    ''' Returns False for an empty path or when the insert fails. Insert errors are caught and kept
+    ''' in risposta.
     ''' </summary>
     Public Function inserisciInDb(ByVal folderTemp As String) As Boolean
 
@@ -245,7 +245,7 @@ Partial Public Class cl_inail
         End Using
 
 
-        Return True
+        Return risposta = "ok"
 
     End Function
 
@@ -347,8 +347,8 @@ Partial Public Class cl_inail
     End Function
 
     ''' <summary>
-    ''' Returns True in every case. On Error Resume Next lets a failed delete, unzip or XML read
-    ''' pass silently, so a caller cannot tell a broken archive from a good one.
+    ''' Returns False when the archive cannot be unpacked. Other errors, such as a failed delete
+    ''' or XML read, pass silently under On Error Resume Next.
     ''' </summary>
     Private Function completaApertura(nomefile As String) As Boolean
 
@@ -363,9 +363,10 @@ Partial Public Class cl_inail
         End If
 
         ' .RelX and .CerX files start from the blank database and are imported. percorsoFileAperto
-        ' is not set here, so the next save opens the dialog and writes a new .InaX instead of
+        ' is cleared here, so the next save opens the dialog and writes a new .InaX instead of
         ' overwriting the source file.
         If nomefile.ToLower.EndsWith(".relx") Or nomefile.ToLower.EndsWith(".cerx") Then
+            percorsoFileAperto = ""
 
             File.Copy(Folder_Inail() & "inail_vuoto.sdf", p_foldertemp & "\inail.sdf")
 
@@ -374,7 +375,15 @@ Partial Public Class cl_inail
 
 
         Else
-            Zip.Decomprimi(p_foldertemp, ".zip", nomefile, False, False)
+            ' An archive that cannot be unpacked leaves a blank dossier with no file name, so no
+            ' later save overwrites a file with it.
+            If Not Zip.Decomprimi(p_foldertemp, ".zip", nomefile, False, False) Then
+                percorsoFileAperto = ""
+                nomeFileAperto = ""
+                creaNuovaTemp(True)
+                MessageBox.Show("Impossibile aprire il file " & nomefile, "Apertura", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End If
             percorsoFileAperto = nomefile
             nomeFileAperto = System.IO.Path.GetFileName(percorsoFileAperto)
             ' ReadXml runs only when the archive holds ProgettoCorrente.xml. Without it,
@@ -492,8 +501,8 @@ Partial Public Class cl_inail
     End Sub
 
     ''' <summary>
-    ''' Returns False only when the user picks Cancel. No and Yes both let the caller continue, and
-    ''' Yes saves first.
+    ''' Returns False when the user picks Cancel or the save does not succeed. No lets the caller
+    ''' continue, and Yes saves first.
     ''' </summary>
     Public Function messaggioChiusura() As Boolean
 
@@ -504,7 +513,7 @@ Partial Public Class cl_inail
         If risposta = DialogResult.Cancel Then
             Return False
         ElseIf risposta = DialogResult.Yes Then
-            salvaFileProgetto()
+            If salvaFileProgetto() = False Then Return False
         End If
 
         Return True
@@ -583,9 +592,9 @@ Partial Public Class cl_inail
             Dim dr As SqlCeDataReader
             dr = cmd1.ExecuteReader
             Dim count As Integer = 0
-            If dr.Read Then
-                ' A NULL or zero id counts as "fallito". When a row is found, this result replaces
-                ' the insert's own outcome. If no row is found, the insert's "ok" or exception
+            If dr.Read AndAlso risposta = "ok" Then
+                ' A NULL or zero id counts as "fallito". When the insert succeeded and a row is
+                ' found, this result replaces "ok". Otherwise the insert's "ok" or exception
                 ' text is returned.
                 risposta = IIf(dr.GetValue(0) Is DBNull.Value, "fallito", IIf(dr.GetValue(0) = 0, "fallito", "ok"))
             Else
@@ -667,7 +676,7 @@ Partial Public Class cl_inail
             Dim dr As SqlCeDataReader
             dr = cmd1.ExecuteReader
             Dim count As Integer = 0
-            If dr.Read Then
+            If dr.Read AndAlso risposta = "ok" Then
                 risposta = IIf(dr.GetValue(0) Is DBNull.Value, "fallito", IIf(dr.GetValue(0) = 0, "fallito", "ok"))
             Else
 

@@ -161,7 +161,8 @@ Public Class frmMAIN
         If ClGlobal.prog Is Nothing Then ClGlobal.prog = New clProgetto
 
         Dim args() As String = Environment.GetCommandLineArgs()
-        If args.Length > 1 AndAlso File.Exists(args(1)) Then
+        ' Only a dossier or a project of the main program is opened (the open dialog's kinds).
+        If args.Length > 1 AndAlso File.Exists(args(1)) AndAlso {".inax", ".relx", ".cerx"}.Contains(Path.GetExtension(args(1)).ToLower) Then
             Apri(args(1))
         Else
             Nuovo()
