@@ -11,6 +11,8 @@ Public Class ctrGeneratori
     Private pStileNormale As New DevComponents.DotNetBar.ElementStyle
     Private pStilePreferito As New DevComponents.DotNetBar.ElementStyle
     Private pIdDaSelezionare As Integer
+    ' Set when a reload is requested while a load is running; the reload starts when it ends.
+    Private pRicaricaInAttesa As Boolean
 
     Public Event AddElement(ByVal sender As Object, ByVal e As System.EventArgs)
 
@@ -44,6 +46,7 @@ Public Class ctrGeneratori
         End If
         ' Clearing the collection makes DoWork reload it, because DoWork only loads when it is
         ' Nothing.
+        If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True : Exit Sub
         pGeneratori = Nothing
         BackgroundWorker1.RunWorkerAsync()
     End Sub
@@ -61,12 +64,22 @@ Public Class ctrGeneratori
         Me.AdvTree2.Visible = True
         Me.PanelCerca.Visible = True
         Me.PanelGen.BringToFront()
+        If pRicaricaInAttesa Then
+            pRicaricaInAttesa = False
+            pGeneratori = Nothing
+            BackgroundWorker1.RunWorkerAsync()
+        End If
     End Sub
+
+    Private Function LeggiFiltri() As Object()
+        Return New Object() {txtCerca.Text, btnPreferiti.Checked}
+    End Function
 
     Private Sub BackgroundWorker1_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         On Error Resume Next
-        Dim nomeDaCercare As String = txtCerca.Text
-        Dim soloPreferiti = btnPreferiti.Checked
+        Dim pValori As Object() = CType(Me.Invoke(New Func(Of Object())(AddressOf LeggiFiltri)), Object())
+        Dim nomeDaCercare As String = CStr(pValori(0))
+        Dim soloPreferiti As Boolean = CBool(pValori(1))
         If pGeneratori Is Nothing Then
             pGeneratori = New Archivi.Elementi.clCollezioneGeneratori
             ' The search text and the favourites flag are applied by the query. The service and
@@ -77,6 +90,7 @@ Public Class ctrGeneratori
 
     Private Sub txtCerca_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCerca.KeyDown
         If e.KeyCode = Keys.Return Then
+            If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True : Exit Sub
             pGeneratori = Nothing
             BackgroundWorker1.RunWorkerAsync()
         End If
@@ -128,7 +142,7 @@ Public Class ctrGeneratori
                 newGen.idGen = idGen
                 newGen.ShowDialog()
                 pGeneratori = Nothing
-                BackgroundWorker1.RunWorkerAsync()
+                If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True Else BackgroundWorker1.RunWorkerAsync()
                 ' Setting the id after starting the worker still works. RunWorkerCompleted runs on
                 ' this UI thread, so Mostra only runs after this handler returns.
                 pIdDaSelezionare = idGen
@@ -164,7 +178,7 @@ Public Class ctrGeneratori
         ProgressBar1.Visible = True
         Application.DoEvents()
         Call initAdvtree()
-        BackgroundWorker1.RunWorkerAsync()
+        If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True Else BackgroundWorker1.RunWorkerAsync()
     End Sub
 
     Public Sub Mostra()

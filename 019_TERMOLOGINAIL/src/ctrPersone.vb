@@ -15,6 +15,10 @@ Public Class ctrPersone
     ''' Row id to reselect after a reload; 0 means none.
     ''' </summary>
     Private pIdDaSelezionare As Integer
+    ''' <summary>
+    ''' Set when a reload is requested while a load is running; the reload starts when it ends.
+    ''' </summary>
+    Private pRicaricaInAttesa As Boolean
 
     Public Sub New()
 
@@ -41,7 +45,7 @@ Public Class ctrPersone
                 ' the start, but Mostra only runs in RunWorkerCompleted on this thread, so it
                 ' still sees the value.
                 pPersoneImprese = Nothing
-                BackgroundWorker1.RunWorkerAsync()
+                If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True Else BackgroundWorker1.RunWorkerAsync()
                 pIdDaSelezionare = pId
             Case sender Is btnPreferito
                 If pId < 0 Then Exit Sub
@@ -64,6 +68,7 @@ Public Class ctrPersone
     Private Sub btnPreferiti_CheckedChanged(sender As Object, e As EventArgs) Handles btnPreferiti.CheckedChanged
         On Error Resume Next
         If btnPreferiti.Checked Then btnPreferiti.Text = "❤" Else btnPreferiti.Text = ChrW(&HE006)
+        If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True : Exit Sub
         pPersoneImprese = Nothing
         BackgroundWorker1.RunWorkerAsync()
     End Sub
@@ -71,29 +76,44 @@ Public Class ctrPersone
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Me.ProgressBar1.Visible = False
         Mostra()
+        ' A failed read is shown once but not kept as cache.
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing Then pPersoneImprese = Nothing
         ' Reset after Mostra so later reloads do not reselect the same row.
         pIdDaSelezionare = 0
         Me.PanelGen.Visible = True
         Me.AdvTree2.Visible = True
         Me.PanelCerca.Visible = True
         Me.PanelGen.BringToFront()
+        If pRicaricaInAttesa Then
+            pRicaricaInAttesa = False
+            pPersoneImprese = Nothing
+            BackgroundWorker1.RunWorkerAsync()
+        End If
     End Sub
+
+    Private Function LeggiFiltri() As Object()
+        Return New Object() {Me.txtCerca.Text, btnPreferiti.Checked}
+    End Function
 
     Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
         On Error Resume Next
-        Dim pFiltro As String = Me.txtCerca.Text
-        Dim pPref As Boolean = btnPreferiti.Checked
+        Dim pValori As Object() = CType(Me.Invoke(New Func(Of Object())(AddressOf LeggiFiltri)), Object())
+        Dim pFiltro As String = CStr(pValori(0))
+        Dim pPref As Boolean = CBool(pValori(1))
         ' The database is read only when the cache was cleared; otherwise the existing collection
         ' is shown again.
         If pPersoneImprese Is Nothing Then
             pPersoneImprese = New Archivi.Elementi.clCollezione_Anagrafica
-            pPersoneImprese.readFromDBFastLite(Nothing, New Date(1999, 1, 1), Me.txtCerca.Text, btnPreferiti.Checked)
+            Err.Clear()
+            pPersoneImprese.readFromDBFastLite(Nothing, New Date(1999, 1, 1), pFiltro, pPref)
+            If Err.Number <> 0 Then e.Result = False
         End If
     End Sub
 
     Private Sub txtCerca_KeyDown(sender As Object, e As KeyEventArgs) Handles txtCerca.KeyDown
         ' 13 is Enter, matching the "press enter" watermark.
         If e.KeyCode = 13 Then
+            If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True : Exit Sub
             pPersoneImprese = Nothing
             BackgroundWorker1.RunWorkerAsync()
         End If
@@ -170,7 +190,7 @@ Public Class ctrPersone
         ' Lets the progress bar paint before the tree setup and the load.
         Application.DoEvents()
         initAdvtree()
-        BackgroundWorker1.RunWorkerAsync()
+        If BackgroundWorker1.IsBusy Then pRicaricaInAttesa = True Else BackgroundWorker1.RunWorkerAsync()
     End Sub
 
     Sub Mostra()
