@@ -204,6 +204,10 @@ Public Class ctrStampaRelazioni
             WebBrowser1.Navigate("about:blank")
 
             System.IO.File.Delete(nomefilePDF)
+            If Not System.IO.File.Exists(nomefilePDF) Then
+                needToDeleteFile = False
+                fileNameToDelete = ""
+            End If
             AdvTree2.SelectedNode.Remove()
             TextControl1.Text = ""
             Return True
@@ -230,7 +234,11 @@ Public Class ctrStampaRelazioni
             If Me.fileNameToDelete <> "" Then
                 If System.IO.File.Exists(fileNameToDelete) Then
                     Me.WebBrowser1.Dispose()
-                    System.IO.File.Delete(fileNameToDelete)
+                    Try
+                        System.IO.File.Delete(fileNameToDelete)
+                    Catch ex As System.IO.IOException
+                    Catch ex As UnauthorizedAccessException
+                    End Try
                     Me.needToDeleteFile = False
                     Me.fileNameToDelete = ""
                     Me.WebBrowser1 = New WebBrowser
