@@ -418,7 +418,7 @@ Public Class dimDispGen_PerStampa
 						field.Text = 1
 					End If
 				Case "Num_VerificaVsCircGen".ToUpper
-					If Val(P04(i_riga)("P04_VC_NValvole")) >= IIf(Val(P04(i_riga)("P04_VC_PotGlob")) > 580, 2, 1) Then
+					If Val(P04(i_riga)("P04_VC_NValvole")) >= IIf(Val(P04(i_riga)("P04_VC_PotGlob")) > 500, 2, 1) Then
 						field.Text = "SI"
 					Else
 						field.Text = "NO"
