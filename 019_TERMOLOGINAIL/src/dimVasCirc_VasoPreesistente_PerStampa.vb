@@ -59,8 +59,6 @@ Public Class dimVasCirc_VasoPreesistente_PerStampa
 
 
     Public Sub Stampa()
-        ' A failing statement is skipped and the loop carries on with the next field.
-        On Error Resume Next
         Dim ListaJson As String
         ' P01
         ListaJson = progetto_da_termopad.ReadTable("P01")
@@ -88,17 +86,20 @@ Public Class dimVasCirc_VasoPreesistente_PerStampa
         StampaGenerica.CaricaFile(Tx, _nomeTemplate, False)
         Dim RecTab As TXTextControl.Table
         Dim CelleDaCancellare As Integer
-        ' testo is declared once outside the loop and never cleared. A field whose lookup does not
-        ' run, or fails, therefore receives the last text assigned.
+        ' testo is cleared for each field, so a field whose lookup does not run, or fails,
+        ' receives an empty text.
         Dim testo As String = ""
 
+        ' A failing statement is skipped and the loop carries on with the next field.
+        On Error Resume Next
         For Each C As TXTextControl.ApplicationField In Tx.ApplicationFields
             Dim Codice As String
             Dim Item As String()
             Dim Par As String = C.Parameters(0)
+            testo = ""
             ' Field names are compared case-insensitively, but spellings such as "marcaVeCrc" and
             ' the "Gen" suffixes must match the template as written.
-            Select Case Par.ToUpper
+            Select Case Par.Split("|")(0).ToUpper
                 Case "capitolo".ToUpper
                     C.Text = p_Capitolo
                 Case "paragrafo".ToUpper
@@ -332,8 +333,9 @@ Public Class dimVasCirc_VasoPreesistente_PerStampa
 
             End Select
         Next
-        ' Header and footer are added after the fields. Under On Error Resume Next, Dispose is
-        ' reached even if saving fails.
+        On Error GoTo 0
+        ' Header and footer are added after the fields. A failure while saving reaches the
+        ' caller.
         StampaGenerica.Aggiungi_Intestazione_PieDiPagina(Tx, True, "")
         StampaGenerica.SalvaDOC(Tx, _nomeFileFinale)
         Tx.Dispose()
