@@ -63,6 +63,7 @@ Public Class frmDimTubo
 
         Select Case tipo
             Case "sicurezza"
+                TS_Calcola()
                 dati("P04_buf_dQTS") = P04_dQT.Value
                 dati("P04_buf_dDveroTS") = P04_dDveroT.Value
                 dati("P04_buf_dDminTS") = P04_dDminT.Value
@@ -71,6 +72,7 @@ Public Class frmDimTubo
                 dati("P04_Vaso_VA_TSDiamMinIn") = P04_dDveroT.Value
 
             Case "carico"
+                TCarico_Calcola()
                 dati("P04_buf_dQTCarico") = P04_dQT.Value
                 dati("P04_buf_dDveroTCarico") = P04_dDveroT.Value
                 dati("P04_buf_dDminTCarico") = P04_dDminT.Value

@@ -39,6 +39,7 @@ Public Class frmDimVasoAperto
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         On Error Resume Next
+        VA_Calcola()
         dati("P04_buf_dVA_VolTot") = P04_dVA_VolTot.Value
         dati("P04_buf_dVA_tm") = P04_dVA_tm.Value
         ' Values go both to the buffer keys and to the shared project keys.
