@@ -76,6 +76,8 @@ Public Class frmPrestampa
     ' stays open.
     If Not AbilitazioneCache.Cache.ModuloAbilitato_MessaggioGOPRO(Abilitazione.E_MODULI_DALNOTIX.stampa_generica_documento, False) Then Exit Sub
 
+    Dim nomePrecedente As String = nomeFileFinale
+
 
     Select Case modalità
 
@@ -119,6 +121,11 @@ Public Class frmPrestampa
     ' nothing.
     SalvaCheck()
 
+    If nomeFileFinale <> nomePrecedente AndAlso Not File.Exists(nomeFileFinale) Then
+      nomeFileFinale = nomePrecedente
+      MessageBox.Show("Impossibile creare il documento.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+      Exit Sub
+    End If
 
     Me.DialogResult = DialogResult.OK
     Me.Close()
