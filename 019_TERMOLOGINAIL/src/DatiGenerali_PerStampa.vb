@@ -55,7 +55,7 @@ Public Class DatiGenerali_PerStampa
 
         ' "002" picks the _VC template and any other value picks _VA. The file names must match
         ' the files on disk exactly, including the space before the suffix.
-        If Me.P03(0).Item("P03_selVaso") = "002" Then
+        If Me.P03.Count > 0 AndAlso Me.P03(0).Item("P03_selVaso") = "002" Then
             nomeTemplate = Path.Combine(Programma.Folder_Templates(), "INAIL_Relazione_dim_dispositivi_INAIL _VC.doc")
         Else
             nomeTemplate = Path.Combine(Programma.Folder_Templates(), "INAIL_Relazione_dim_dispositivi_INAIL _VA.doc")

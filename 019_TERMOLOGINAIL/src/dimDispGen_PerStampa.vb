@@ -47,7 +47,7 @@ Public Class dimDispGen_PerStampa
 
 		' Only the first P03 row decides the template: "002" selects the VC layout, any other
 		' value the VA layout.
-		If P03(0)("P03_selVaso") = "002" Then
+		If P03.Count > 0 AndAlso P03(0)("P03_selVaso") = "002" Then
 			Return Path.Combine(Programma.Folder_Templates(), "INAIL_Relazione_dim_dispositivi_INAIL _VC_4.doc")
 		Else
 			Return Path.Combine(Programma.Folder_Templates(), "INAIL_Relazione_dim_dispositivi_INAIL _VA_4.doc")

@@ -26,7 +26,7 @@ Public Class riassVasi_PerStampa
 
         ' Empty, "null" or non-JSON text leaves P03 as it was. A single JSON object is wrapped
         ' in brackets so it deserializes as a one-item list.
-        If tabella IsNot Nothing AndAlso tabella <> "" And tabella <> "null" And (tabella.StartsWith("{") Or tabella.StartsWith("[")) Then
+        If tabella IsNot Nothing AndAlso tabella <> "" AndAlso tabella <> "null" AndAlso (tabella.StartsWith("{") Or tabella.StartsWith("[")) Then
             If tabella.StartsWith("{") Then
                 tabella = "[" + tabella + "]"
             End If
@@ -35,7 +35,7 @@ Public Class riassVasi_PerStampa
         End If
         ' Only the first P03 row decides the template. "002" selects the VC template; any
         ' other code selects the VA one.
-        If P03(0).Item("P03_selVaso") = "002" Then
+        If P03 IsNot Nothing AndAlso P03.Count > 0 AndAlso P03(0).Item("P03_selVaso") = "002" Then
             Return Path.Combine(Strumenti.Programma.Folder_Templates, "INAIL_Relazione_dim_dispositivi_INAIL _VC_3.doc")
         Else
             Return Path.Combine(Strumenti.Programma.Folder_Templates, "INAIL_Relazione_dim_dispositivi_INAIL _VA_3.doc")
@@ -151,7 +151,7 @@ Public Class riassVasi_PerStampa
                     ' Data rows start at row 3. Generator rows come first, then circuit rows
                     ' continue from where cellaY stopped.
                     cellaY = 3
-                    If P04.Count - 1 + P05.Count - 1 > 0 Then
+                    If P04.Count - 1 + P05.Count > 0 Then
                         ' This inserts enough rows after the first data row for every group
                         ' and circuit. For example, 2 groups and 3 circuits add 4 rows, giving
                         ' rows 3 to 7.
