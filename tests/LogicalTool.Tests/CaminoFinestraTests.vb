@@ -29,7 +29,7 @@ Public Class CaminoFinestraTests
             Dim avanti = CType(f.Controls.Find("btnAvanti", True)(0), Button)
             avanti.PerformClick()
             For Each v In {("txtAltitudine", "0"), ("txtArea", "700"), ("txtAltezza", "10"), ("txtCurve", "0"), ("txtLunghezza", "0")}
-                CType(f.Controls.Find(v.Item1, True)(0), RensaTra.Controlli.LogicalTextBox).Value = v.Item2
+                CType(f.Controls.Find(v.Item1, True)(0), RensaTra.Controlli.LogicalTextBox).Text = v.Item2
             Next
             CType(f.Controls.Find("cmbCaminetto", True)(0), ComboBox).SelectedIndex = clCalcoloPotenza.TipoCaminetto.Aperto
             CType(f.Controls.Find("cmbCombustibile", True)(0), ComboBox).SelectedIndex = clCalcoloPotenza.TipoCombustibile.Solido

@@ -5,6 +5,7 @@ Imports RensaTra
 Namespace LogicalTool.Camino
 Public Class ctrCalcoloPotenzaCamino
     Private ComuneCorrente As String = ""
+    Private Caricamento As Boolean = False
 
     Public Sub New()
 
@@ -63,8 +64,9 @@ Public Class ctrCalcoloPotenzaCamino
             txtCivico.Text = .NrCivico
         End With
 
-        ' Each assignment below raises ValueChanged or SelectedIndexChanged, and those handlers
-        ' run Calcola and so Registra.
+        ' Each assignment below raises ValueChanged or SelectedIndexChanged; Calcola is skipped
+        ' while loading and run once at the end.
+        Caricamento = True
         With clCamino.CalcoloPotenza
             txtAltitudine.Value = .AltitudineSlm
             cmbCaminetto.SelectedIndex = .Caminetto
@@ -74,6 +76,8 @@ Public Class ctrCalcoloPotenzaCamino
             txtCurve.Value = .Curve
             txtLunghezza.Value = .Lunghezza
         End With
+        Caricamento = False
+        Calcola()
     End Sub
 
     Public Function Controlla() As Boolean
@@ -130,6 +134,8 @@ Public Class ctrCalcoloPotenzaCamino
     ''' </summary>
     Private Sub Calcola()
         On Error Resume Next
+
+        If Caricamento Then Exit Sub
 
         ' Pushes the current control values into clCamino first, so the calculation never runs on
         ' values from before the last edit.
