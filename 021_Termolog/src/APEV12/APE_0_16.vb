@@ -669,9 +669,12 @@ Public Class typeDatiCatastaliSubalterni
         ' Clearing first means a reused instance does not keep ranges from an earlier read.
         subDA = Nothing
         subA = Nothing
-        ' Each pass consumes two elements. The loop only ends when the reader reaches end of
-        ' input, not at the end of this element.
-        Do While Not (reader.EOF)
+        ' Step into the wrapper element. An empty wrapper holds no pairs.
+        Dim isEmpty As Boolean = reader.IsEmptyElement
+        reader.ReadStartElement()
+        If isEmpty Then Exit Sub
+        ' Each pass consumes two elements. The loop ends at the end tag of this element.
+        Do While reader.MoveToContent() <> System.Xml.XmlNodeType.EndElement
 
             ' On the first pair the arrays are created with one slot. After that, ReDim Preserve
             ' keeps the existing values and adds one slot.
@@ -693,6 +696,7 @@ Public Class typeDatiCatastaliSubalterni
 
 
         Loop
+        reader.ReadEndElement()
 
     End Sub
 
