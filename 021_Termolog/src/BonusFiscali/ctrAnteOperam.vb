@@ -244,13 +244,13 @@ Public Class ctrAnteOperam
         ' The listener is suspended so that loading values in code does not count as a user edit.
         dataListener.SospendiListener()
 
-        ' A value outside a control's range fails and is skipped, and that control keeps its
-        ' previous value. For example, NrUI = 0 is below txtUI's minimum of 1.
+        ' A count outside its numeric control's range is set to the nearest limit of that range.
+        ' For example, NrUI = 0 is below txtUI's minimum of 1 and becomes 1.
         tbl.SuspendLayout()
         Dim aa As clAnteOperam = ClGlobal.prog.AnteOperam
 
-        txtUI.Value = aa.NrUI
-        txtPertinenze.Value = aa.NrPertinenze
+        txtUI.Value = Math.Min(Math.Max(aa.NrUI, txtUI.Minimum), txtUI.Maximum)
+        txtPertinenze.Value = Math.Min(Math.Max(aa.NrPertinenze, txtPertinenze.Minimum), txtPertinenze.Maximum)
 
         Classe = aa.Classe
         QualitaInverno = aa.QualitàInverno
