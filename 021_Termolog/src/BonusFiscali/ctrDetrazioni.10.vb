@@ -31,20 +31,22 @@ Partial Public Class ctrDetrazioni
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Progetto).InitGrid()
 
         'inserisco il progetto
+        Err.Clear()
         Dim importatore As New Termolog.VerificheDiLegge.clCompilaVerificheDiLegge_Detrazioni(Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Progetto))
         ' The importer writes into the grid given to its constructor and reports progress through
         ' the shared step bar. Its errori_verifiche list is read only after this call returns.
         Call importatore.ScriviVerificheDiLegge(VERIFICHE_DETRAZIONE.Progetto, Me.IstanzaVerifiche, Me.StepProgress.Progress, Me.StepProgress.LabelStato)
         errori_termini.AddRange(importatore.errori_verifiche)
+        Dim importazione_fallita As Boolean = (Err.Number <> 0)
 
         ' Row 1 is hidden while updates are still suspended, so the grid redraws once, already in
         ' its final layout.
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Progetto).Grid.HideRows(1) = True
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Progetto).Grid.EndUpdate()
 
-        ' The status is Verificato only when the importer reported no errors at all. One error of
-        ' any kind marks the whole check NonVerificato.
-        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.Progetto) = IIf(errori_termini.Count = 0, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
+        ' The status is Verificato only when the import completed and reported no errors at all.
+        ' One error of any kind marks the whole check NonVerificato.
+        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.Progetto) = IIf(errori_termini.Count = 0 AndAlso Not importazione_fallita, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
         ' The error list is stored whole, so the failed items stay available alongside the status.
         Me.clDetrazioni.VerificheNegative(VERIFICHE_DETRAZIONE.Progetto) = errori_termini
 
@@ -118,14 +120,16 @@ Partial Public Class ctrDetrazioni
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti).Grid.BeginUpdate()
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti).InitGrid()
 
+        Err.Clear()
         Dim importatore_aree_serramenti As New clCompilaVerificheDiLegge_Detrazioni(Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti))
         Call importatore_aree_serramenti.ScriviVerificheDiLegge(VERIFICHE_DETRAZIONE.AreaSerramenti, Me.IstanzaVerifiche, Me.StepProgress.Progress, Me.StepProgress.LabelStato)
         errori_area_serramenti.AddRange(importatore_aree_serramenti.errori_verifiche)
+        Dim importazione_fallita As Boolean = (Err.Number <> 0)
 
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti).Grid.HideRows(1) = True
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.AreaSerramenti).Grid.EndUpdate()
 
-        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.AreaSerramenti) = IIf(errori_area_serramenti.Count = 0, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
+        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.AreaSerramenti) = IIf(errori_area_serramenti.Count = 0 AndAlso Not importazione_fallita, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
         Me.clDetrazioni.VerificheNegative(VERIFICHE_DETRAZIONE.AreaSerramenti) = errori_area_serramenti
 
         Verifica(VERIFICHE_DETRAZIONE.AreaSerramenti, Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.AreaSerramenti))
@@ -152,13 +156,17 @@ Partial Public Class ctrDetrazioni
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Piemonte).InitGrid()
 
         'inserisco le regionali
+        Err.Clear()
         Dim importatore_emilia_romagna As New clCompilaVerificheDiLegge_Detrazioni(Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.EmiliaRomagna))
         Call importatore_emilia_romagna.ScriviVerificheDiLegge(VERIFICHE_DETRAZIONE.EmiliaRomagna, Me.IstanzaVerifiche, Me.StepProgress.Progress, Me.StepProgress.LabelStato)
         errori_emilia_romagna.AddRange(importatore_emilia_romagna.errori_verifiche)
+        Dim importazione_emilia_romagna_fallita As Boolean = (Err.Number <> 0)
 
+        Err.Clear()
         Dim importatore_piemonte As New clCompilaVerificheDiLegge_Detrazioni(Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Piemonte))
         Call importatore_piemonte.ScriviVerificheDiLegge(VERIFICHE_DETRAZIONE.Piemonte, Me.IstanzaVerifiche, Me.StepProgress.Progress, Me.StepProgress.LabelStato)
         errori_piemonte.AddRange(importatore_piemonte.errori_verifiche)
+        Dim importazione_piemonte_fallita As Boolean = (Err.Number <> 0)
 
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.EmiliaRomagna).Grid.HideRows(1) = True
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.EmiliaRomagna).Grid.EndUpdate()
@@ -166,12 +174,12 @@ Partial Public Class ctrDetrazioni
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Piemonte).Grid.HideRows(1) = True
         Me.CtrVerifiche.Griglia_Detrazione(VERIFICHE_DETRAZIONE.Piemonte).Grid.EndUpdate()
 
-        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.EmiliaRomagna) = IIf(errori_emilia_romagna.Count = 0, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
+        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.EmiliaRomagna) = IIf(errori_emilia_romagna.Count = 0 AndAlso Not importazione_emilia_romagna_fallita, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
         Me.clDetrazioni.VerificheNegative(VERIFICHE_DETRAZIONE.EmiliaRomagna) = errori_emilia_romagna
 
         Verifica(VERIFICHE_DETRAZIONE.EmiliaRomagna, Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.EmiliaRomagna))
 
-        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.Piemonte) = IIf(errori_piemonte.Count = 0, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
+        Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.Piemonte) = IIf(errori_piemonte.Count = 0 AndAlso Not importazione_piemonte_fallita, STATO_VERIFICA.Verificato, STATO_VERIFICA.NonVerificato)
         Me.clDetrazioni.VerificheNegative(VERIFICHE_DETRAZIONE.Piemonte) = errori_piemonte
 
         Verifica(VERIFICHE_DETRAZIONE.Piemonte, Me.clDetrazioni.StatoVerifiche(VERIFICHE_DETRAZIONE.Piemonte))

@@ -181,18 +181,18 @@ Partial Public Class ctrDetrazioni
 
         ' IIf evaluates both branches and returns Object, so CInt converts the chosen
         ' STATO_VERIFICA back to Integer. An empty error list gives Verificato, and one or more
-        ' errors give NonVerificato.
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Trasmittanza_Strutture) = CInt(IIf(errori_tr_ish.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        ' errors, or no check results to write, give NonVerificato.
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Trasmittanza_Strutture) = CInt(IIf(errori_tr_ish.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Trasmittanza_Strutture) = errori_tr_ish
         ' Verifica reads the state back from StatoVerifiche, so the state must be assigned first.
         ' The empty string stands where Congruità passes an intervention type.
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Trasmittanza_Strutture, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Trasmittanza_Strutture), "")
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.ggl_sh) = CInt(IIf(errori_ggl_sh.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.ggl_sh) = CInt(IIf(errori_ggl_sh.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.ggl_sh) = errori_ggl_sh
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.ggl_sh, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.ggl_sh), "")
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Ucredil) = CInt(IIf(errori_ucr.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Ucredil) = CInt(IIf(errori_ucr.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
 
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Ucredil) = errori_ucr
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Ucredil, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Ucredil), "")
@@ -239,11 +239,11 @@ Partial Public Class ctrDetrazioni
         CtrVerifiche.Griglia_Detrazione(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Int).Grid.EndUpdate()
 
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Sup) = CInt(IIf(errori_sup.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Sup) = CInt(IIf(errori_sup.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Sup) = errori_sup
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Sup, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Sup), "")
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Int) = CInt(IIf(errori_int.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Int) = CInt(IIf(errori_int.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Int) = errori_int
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Int, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Condensa_Int), "")
 
@@ -286,11 +286,11 @@ Partial Public Class ctrDetrazioni
         CtrVerifiche.Griglia_Detrazione(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp).Grid.EndUpdate()
 
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Generatore) = CInt(IIf(errori_stg.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Generatore) = CInt(IIf(errori_stg.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Generatore) = errori_stg
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Generatore, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Generatore), "")
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp) = CInt(IIf(errori_sist.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp) = CInt(IIf(errori_sist.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp) = errori_sist
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.SistemiImp), "")
 
@@ -320,7 +320,7 @@ Partial Public Class ctrDetrazioni
         CtrVerifiche.Griglia_Detrazione(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni).Grid.HideRows(1) = True
         CtrVerifiche.Griglia_Detrazione(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni).Grid.EndUpdate()
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni) = CInt(IIf(errori_detr.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni) = CInt(IIf(errori_detr.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni) = errori_detr
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni), "")
         Verifica_Salva(clBonusFiscali.VERIFICHE_DETRAZIONE.Detrazioni)
@@ -350,7 +350,7 @@ Partial Public Class ctrDetrazioni
         CtrVerifiche.Griglia_Detrazione(clBonusFiscali.VERIFICHE_DETRAZIONE.Muffa).Grid.EndUpdate()
 
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Muffa) = CInt(IIf(errori_mf.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Muffa) = CInt(IIf(errori_mf.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.Muffa) = errori_mf
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.Muffa, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.Muffa), "")
 
@@ -380,7 +380,7 @@ Partial Public Class ctrDetrazioni
         CtrVerifiche.Griglia_Detrazione(clBonusFiscali.VERIFICHE_DETRAZIONE.HprimoT).Grid.EndUpdate()
 
 
-        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.HprimoT) = CInt(IIf(errori_hpt.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.HprimoT) = CInt(IIf(errori_hpt.Count = 0 AndAlso IstanzaVerifiche IsNot Nothing, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         clDetrazioni.VerificheNegative(clBonusFiscali.VERIFICHE_DETRAZIONE.HprimoT) = errori_hpt
         Verifica(clBonusFiscali.VERIFICHE_DETRAZIONE.HprimoT, clDetrazioni.StatoVerifiche(clBonusFiscali.VERIFICHE_DETRAZIONE.HprimoT), "")
 
