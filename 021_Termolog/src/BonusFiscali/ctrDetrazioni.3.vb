@@ -363,7 +363,7 @@ Partial Public Class ctrDetrazioni
                 Verifica_CaricaEsistenti(False, pScenarioCollettivo.GUID)
             End If
 
-            If IstanzaVerifiche Is Nothing AndAlso calcolato Then
+            If IstanzaVerifiche Is Nothing AndAlso Not calcolato AndAlso Not ClGlobal.prog.SuperBonus Then
                 If (MsgBox("Vuoi eseguire le verifiche e la valutazione dell'accesso ai bonus fiscali?", vbQuestion + vbYesNo, My.Resources.Attenzione) = vbYes) Then
                     CalcolaTutto()
                 End If
