@@ -481,6 +481,7 @@ Partial Public Class ctrDetrazioni
                     F.Width = PanelAssistenteVirtualeVero.Width
                     PanelAssistenteVirtualeVero.Visible = False
                     F.ShowDialog()
+                    F.Dispose()
 
                     If prog.SuperBonusProgettista = False Then Sostituzioni_Ripristina()
 
