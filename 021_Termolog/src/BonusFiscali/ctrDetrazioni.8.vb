@@ -26,6 +26,7 @@ Partial Public Class ctrDetrazioni
         ' Only the non-XML path reads a saved instance into IstanzaVerifiche. The XML path does
         ' not set it here and fills each grid through CaricaGriglia instead.
         If daXML = False Then
+            IstanzaVerifiche = Nothing
             ' The saved checks are looked up under GUID_UI only when the program runs in
             ' tax-bonus-only mode and GUID_UI differs from the building's GUID. In every other
             ' case the first argument is left empty.
@@ -38,6 +39,7 @@ Partial Public Class ctrDetrazioni
             ' With no saved instance the panel is emptied and the method returns before the wait
             ' cursor is set, so this path needs no cursor reset.
             If IstanzaVerifiche Is Nothing Then
+                If Err.Number <> 0 Then MessageBox.Show(Err.Description)
                 CtrVerifiche.Svuota()
                 Exit Sub
             End If
