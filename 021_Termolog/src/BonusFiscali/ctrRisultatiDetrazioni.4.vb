@@ -256,7 +256,7 @@ Namespace BonusFiscali
                 If DecretoCorrente = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX Then
                     DecretoAnalisi = "Decreto Requisiti Minimi"
                 ElseIf DecretoCorrente = clProgetto.eDECRETO.Legge90_LOMBARDIA Then
-                    DecretoAnalisi = "Regione Lombardia D.G.R. 3668"
+                    DecretoAnalisi = "Regione Lombardia D.G.R. 3868"
                 Else
                     DecretoAnalisi = clDati.DECRETO_Da_Enum_a_String(ClGlobal.prog.DecretoUltimoCalcolo, True)
                     ' The Contains check is needed because IndexOf returns -1 when there is no
@@ -590,14 +590,19 @@ Namespace BonusFiscali
 
             Me.Cursor = Cursors.WaitCursor
 
-            ' The file name comes from the check title. For a title T the file is T.xls inside the
-            ' project folder, so exporting the same check twice uses the same path.
-            Dim filename As String = IO.Path.Combine(Programma.Folder_Progetti(), clBonusFiscali.Verifica_Titolo(verifica) & ".xls")
+            ' The file name comes from the check title, with characters not allowed in a file name
+            ' replaced by "_". For a title T the file is T.xls inside the project folder, so
+            ' exporting the same check twice uses the same path.
+            Dim filename As String = IO.Path.Combine(Programma.Folder_Progetti(), ControlliStringhe.ControlloNomeFile(clBonusFiscali.Verifica_Titolo(verifica)) & ".xls")
             Griglia.EsportaXLS(GridControl_Verifica(verifica),
                                filename,
                                Programma.Folder_Progetti(),
                                False,
                                True)
+
+            If Err.Number <> 0 Then
+                MessageBox.Show("Esportazione non riuscita: " & Err.Description, "Esporta", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
 
             ' Because of On Error Resume Next, this line runs even when the export fails, so the
             ' wait cursor is always restored.

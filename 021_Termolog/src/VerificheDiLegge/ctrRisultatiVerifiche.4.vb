@@ -468,6 +468,7 @@ Partial Public Class ctrRisultatiVerifiche
         fName = ControlliStringhe.ControlloNomeFile(fName, "_") & ".xls"
         fName = Path.Combine(Programma.Folder_Progetti(), fName)
         Griglia.EsportaXLS(Me.GridControl_Verifica(verifica), fName, Programma.Folder_Progetti, False, True)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
         ' Because of Resume Next, this runs even when the export fails, so the wait cursor is
         ' always reset.
         Me.Cursor = Cursors.Default

@@ -664,13 +664,13 @@ Public Class ctrRisultatiVerificheEDetrazioni
 
             'estrapola la denominazione del decreto per il titolo della sezione
             Dim nomeDecreto As String = String.Empty
-            ' The minimum-requirements and Lombardia 3668 decrees have fixed titles. Other decrees
+            ' The minimum-requirements and Lombardia 3868 decrees have fixed titles. Other decrees
             ' take their title from the project and keep only the text before the first colon:
             ' "Name: detail" becomes "Name".
             If DecretoCorrente = clProgetto.eDECRETO.Legge90_NORMATIVA_NAEVLARIX Then
                 nomeDecreto = "Decreto Requisiti Minimi"
             ElseIf DecretoCorrente = clProgetto.eDECRETO.Legge90_LOMBARDIA Then
-                nomeDecreto = "Regione Lombardia D.G.R. 3668"
+                nomeDecreto = "Regione Lombardia D.G.R. 3868"
             Else
                 nomeDecreto = clDati.DECRETO_Da_Enum_a_String(ClGlobal.prog.Decreto, ClGlobal.prog.IsVerificatoMotoreCENED2)
                 If nomeDecreto.Contains(":") Then nomeDecreto = nomeDecreto.Remove(nomeDecreto.IndexOf(":"))
@@ -955,9 +955,11 @@ Public Class ctrRisultatiVerificheEDetrazioni
         On Error Resume Next
         Cursor = Cursors.WaitCursor
 
-        ' The file is written to the projects folder and named after the check title.
-        Dim fn As String = Path.Combine(Programma.Folder_Progetti, clBonusFiscali.Verifica_Titolo(verifica) & ".xls")
+        ' The file is written to the projects folder and named after the check title, with
+        ' characters not allowed in a file name replaced by "_".
+        Dim fn As String = Path.Combine(Programma.Folder_Progetti, ControlliStringhe.ControlloNomeFile(clBonusFiscali.Verifica_Titolo(verifica), "_") & ".xls")
         Griglia.EsportaXLS(GridControl_Detrazione(verifica), fn, Programma.Folder_Progetti, False, True)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
 
         Cursor = Cursors.Default
     End Sub
@@ -970,6 +972,7 @@ Public Class ctrRisultatiVerificheEDetrazioni
         Dim NomeFile As String = ControlliStringhe.ControlloNomeFile(tastoXLS, "_") & ".xls"
         NomeFile = Path.Combine(Programma.Folder_Progetti, NomeFile)
         Griglia.EsportaXLS(GridControl_Verifica(verifica), NomeFile, Programma.Folder_Progetti, False, True)
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
 
         Cursor = Cursors.Default
     End Sub
