@@ -345,6 +345,7 @@ Friend Class ctrSostituzione
             .DescPrima = Nome_SDF
             .IdDopo = ImportaStruttura(ID_Intervento, False)
             .DescDopo = Nome_Intervento
+            If .IdPrima <= 0 OrElse .IdDopo <= 0 Then Return Nothing
             ' Costs are taken as entered. CostoElemento is set only for windows.
             .CostoIntervento.CostoUnitario = txtCosto.Value
             .CostoIntervento.CostoAggiuntivo = txtCostoFisso.Value
@@ -1132,7 +1133,9 @@ Friend Class ctrSostituzione
     Private Sub pctAnteprimaStrutturaSDF_Paint(sender As Object, e As PaintEventArgs) Handles pctAnteprimaStrutturaSDF.Paint
         ' The button image starts at the horizontal middle of the panel and sits 30 px above the
         ' bottom. Example: on a 400 × 300 panel with a 40 px image, it is drawn at (200, 230).
-        e.Graphics.DrawImage(My.Resources.inserisci_struttura_bonx_tasto, CInt(Me.pnlAnteprimaSDF.Width / 2), CInt(Me.pnlAnteprimaSDF.Height - My.Resources.inserisci_struttura_bonx_tasto.Height - 30))
+        Using img As Image = My.Resources.inserisci_struttura_bonx_tasto
+            e.Graphics.DrawImage(img, CInt(Me.pnlAnteprimaSDF.Width / 2), CInt(Me.pnlAnteprimaSDF.Height - img.Height - 30))
+        End Using
     End Sub
 
 #End Region

@@ -139,7 +139,12 @@ Partial Friend Class ctrWizard_Sostituzione
 		Dim sostituzioni As New List(Of Sostituzione)
 
 		For Each s As ctrSostituzione In Me.ctrSostituzioni
-			sostituzioni.Add(s.GetSostituzione)
+			Dim sost As Sostituzione = s.GetSostituzione
+			If sost Is Nothing Then
+				MsgBox("Non è stato possibile inserire la sostituzione " & s.TestoSostituzione, MsgBoxStyle.Exclamation, My.Resources.Resources.Attenzione)
+			Else
+				sostituzioni.Add(sost)
+			End If
 		Next
 
 		Return sostituzioni
