@@ -109,10 +109,18 @@ Public Class ctrWizard_BonusFiscali
         ' The footer stays disabled until WorkerCompleted sees both workers idle.
         Me.panelFooter.Cursor = Cursors.WaitCursor
         Me.panelFooter.Enabled = False
-        If WorkerOpache.IsBusy Then WorkerOpache.CancelAsync()
-        WorkerOpache.RunWorkerAsync()
-        If WorkerSerr.IsBusy Then WorkerSerr.CancelAsync()
-        WorkerSerr.RunWorkerAsync()
+        If WorkerOpache.IsBusy Then
+            WorkerOpache.CancelAsync()
+            pRicaricaOpache = True
+        Else
+            WorkerOpache.RunWorkerAsync()
+        End If
+        If WorkerSerr.IsBusy Then
+            WorkerSerr.CancelAsync()
+            pRicaricaSerr = True
+        Else
+            WorkerSerr.RunWorkerAsync()
+        End If
 
         ' pageIntervento exists only after InitPagine, so this check covers New_Load running
         ' earlier.
@@ -133,7 +141,7 @@ Public Class ctrWizard_BonusFiscali
 #Region "CREA INTERVENTO IN BONUS FISCALI"
     ''' <summary>metodo che crea l'intervento sul bonus fiscale</summary>
     Private Sub CreaIntervento()
-        On Error Resume Next
+        On Error GoTo Errore
 
         Me.Cursor = Cursors.WaitCursor
 
@@ -177,10 +185,16 @@ Public Class ctrWizard_BonusFiscali
         'salvo gli scenari
         aScenari.Salva(True)
 
-
+Fine:
+        On Error Resume Next
         ctrSostituzione.ChiudiConnessione()
         clDati.AggiornaStrutture(ClGlobal.folderTemp, ClGlobal.prog, Nothing)
         Me.Cursor = Cursors.Default
+        Exit Sub
+
+Errore:
+        MessageBox.Show(Err.Description, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Resume Fine
 
     End Sub
 
@@ -243,17 +257,28 @@ Public Class ctrWizard_BonusFiscali
 #Region "BACKGROUND WORKER"
     Private WithEvents WorkerOpache As System.ComponentModel.BackgroundWorker
     Private WithEvents WorkerSerr As System.ComponentModel.BackgroundWorker
+    Private pRicaricaOpache As Boolean
+    Private pRicaricaSerr As Boolean
 
     Private Sub WorkerOpache_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles WorkerOpache.DoWork
-        On Error Resume Next
+        On Error GoTo 0
         pOpache = New clCollezioneOpache
         pOpache.RetrieveFromDBFast(Strumenti.Programma.Nome_db, clCollezioneOpache.ETIPOSTRUTTURA.ALL, clCollezioneOpache.E_ORDINAOPACHE.CODICE, "", False)
     End Sub
     Private Sub WorkerOpache_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerOpache.RunWorkerCompleted
         On Error Resume Next
-        ' This runs on the UI thread after DoWork has finished. Because DoWork resumes past
-        ' errors, pOpache may be Nothing or only partly loaded.
-        ctrSostituzione.ListaOpache = pOpache
+        ' This runs on the UI thread after DoWork has finished. If DoWork failed, the error is
+        ' reported in e.Error and pOpache is not handed on.
+        If pRicaricaOpache Then
+            pRicaricaOpache = False
+            WorkerOpache.RunWorkerAsync()
+            Exit Sub
+        End If
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            ctrSostituzione.ListaOpache = pOpache
+        End If
         WorkerCompleted()
     End Sub
 
@@ -263,8 +288,13 @@ Public Class ctrWizard_BonusFiscali
         pFinestre.RetrieveFromDB(Strumenti.Programma.Nome_db, ClGlobal.prog, clCollezioneFinestre.E_ORDINA.codice_asc, "", False, False)
     End Sub
     Private Sub WorkerSerr_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles WorkerSerr.RunWorkerCompleted
-        ' Like the opaque list, the window list is published only after the load ends, and it may
+        ' Like the opaque list, the window list is published only after the load ends. It may
         ' be incomplete if the load failed.
+        If pRicaricaSerr Then
+            pRicaricaSerr = False
+            WorkerSerr.RunWorkerAsync()
+            Exit Sub
+        End If
         ctrSostituzione.ListaSerramenti = pFinestre
         WorkerCompleted()
     End Sub
