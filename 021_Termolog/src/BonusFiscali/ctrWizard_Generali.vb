@@ -183,9 +183,9 @@ Friend Class ctrWizard_Generali
 
     End Sub
     Function Registra() As Boolean Implements RensaTra.Wizard.IWizardable.Registra
-        ' With On Error Resume Next, a failing step is skipped, the rest still run, and the
-        ' function returns True.
-        On Error Resume Next
+        ' If any step fails, the remaining steps are not run, the error is shown, and the
+        ' function returns False.
+        On Error GoTo Errore
         ' Nothing is written unless the name and municipality checks pass.
         If Controlla() = False Then
             Return False
@@ -227,6 +227,9 @@ Friend Class ctrWizard_Generali
         Archivi.ClGlobal.prog.Decreto = clProgetto.DecretoRispettoComune(Strumenti.ControlliStringhe.controlloStringaDaRegistrare(Archivi.ClGlobal.prog.Comune, False), Now)
         Archivi.ClGlobal.prog.DecretoUltimoCalcolo = Archivi.ClGlobal.prog.Decreto
         Return True
+Errore:
+        MsgBox(Err.Description, vbExclamation + vbOKOnly, My.Resources.Resources.Attenzione)
+        Return False
 
     End Function
     Public Sub Help() Implements RensaTra.Wizard.IWizardable.Help
@@ -347,7 +350,7 @@ Friend Class ctrWizard_Generali
 
 
     Private Sub Registra_InfoImmobile()
-        On Error Resume Next
+        On Error GoTo 0
         Dim ZoneRiscaldSR As New Archivi.Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp, False)
         ZoneRiscaldSR.RetrieveFromDB(Nothing, 3, Archivi.ClGlobal.edificio, Archivi.ClGlobal.edificio.GUID, False, False, False)
         For Each ZonaRScaldata As Archivi.Edificio.clZonaRiscaldata_11300 In ZoneRiscaldSR
@@ -363,7 +366,7 @@ Friend Class ctrWizard_Generali
             ZonaRScaldata.SupUtile = txtSupUtile_Zona.Value / ZoneRiscaldSR.Count
             ZonaRScaldata.HMediaNetta = txtHMediaNetta_Zona.Value
             ZonaRScaldata.VolumeNetto = txtVNetto_Zona.Value / ZoneRiscaldSR.Count
-            ZonaRScaldata.writeOnDB(Nothing, ClGlobal.File_DB)
+            If Not ZonaRScaldata.writeOnDB(Nothing, ClGlobal.File_DB) Then Throw New Exception("Salvataggio dei dati della zona non riuscito.")
             'se esiste la prodedura cpRSI_EdificioZone_Scrivi che si attiva sulla inizializzazione del grid, è ovvio che ora dovrebbero andar via questi 3 pipponi.
         Next ZonaRScaldata
 
