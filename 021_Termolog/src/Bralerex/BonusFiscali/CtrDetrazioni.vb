@@ -117,6 +117,7 @@ Partial Public Class ctrDetrazioni
 
         instanceL90 = New clCompilaVerificheDiLegge_90_Singola(iRisultati(tipoVerifica))
         instanceL90.ScriviVerificheDiLegge(tipoVerifica, IstanzaVerifica.Values.ToList, StepProgress.Progress, StepProgress.LabelStato)
+        Dim scritturaRiuscita As Boolean = (Err.Number = 0)
 
         errori_verifiche.AddRange(instanceL90.errori_verifiche)
 
@@ -143,12 +144,12 @@ Partial Public Class ctrDetrazioni
                 Verifica(iRisultati, tipoVerifica, clBonusFiscali.STATO_VERIFICA.Verificato, "Obbligatoria dal 13 Giugno 2022") 'obligatoria a partir del 13o de Junio del 2022
             Else
                 ' IIf evaluates both branches and returns Object. The state is Verificato only
-                ' when no error was collected.
-                Verifica(iRisultati, tipoVerifica, IIf(errori_verifiche.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+                ' when no error was collected and the writer completed.
+                Verifica(iRisultati, tipoVerifica, IIf(errori_verifiche.Count = 0 AndAlso scritturaRiuscita, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
             End If
 
         Else
-            Verifica(iRisultati, tipoVerifica, IIf(errori_verifiche.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+            Verifica(iRisultati, tipoVerifica, IIf(errori_verifiche.Count = 0 AndAlso scritturaRiuscita, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         End If
 
         ' Saving comes last, after the grid has been filled and its state and note written.
@@ -169,9 +170,10 @@ Partial Public Class ctrDetrazioni
 
         instanceCENED2 = New clCompilaVerificheDiLegge_CENED2_Singola(iRisultati(tipoVerifica))
         instanceCENED2.ScriviVerificheDiLegge(tipoVerifica, IstanzaVerifiche, StepProgress.Progress, StepProgress.LabelStato)
+        Dim scritturaRiuscita As Boolean = (Err.Number = 0)
 
         ' List.AddRange throws on Nothing, so the CENED2 error list is added only when present.
-        ' With no errors the table counts as Verificato.
+        ' With no errors and a completed write the table counts as Verificato.
         If instanceCENED2.errori_verifiche IsNot Nothing Then errori_verifiche.AddRange(instanceCENED2.errori_verifiche)
 
         ' Here the required flag comes straight from the single CENED2 instance, not from a loop
@@ -182,7 +184,7 @@ Partial Public Class ctrDetrazioni
         iRisultati(tipoVerifica).Grid.EndUpdate()
 
 
-        Verifica(iRisultati, tipoVerifica, IIf(errori_verifiche.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
+        Verifica(iRisultati, tipoVerifica, IIf(errori_verifiche.Count = 0 AndAlso scritturaRiuscita, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato))
         Verifica_Salva(iRisultati, tipoVerifica)
     End Sub
 
