@@ -184,7 +184,7 @@ Public Class frmCILAS_Wizard
             Stringa = stringF
         ElseIf stringF = "" And stringI <> "" Then
             Stringa = stringI
-        Else
+        ElseIf stringF <> "" And stringI <> "" Then
             ' This branch covers the case where both strings are set. The Replace strips the
             ' shared prefix from the lowercased plant text, giving "Interventi di riqualificazione
             ' dell'involucro e  degli impianti" with a double space.
@@ -192,7 +192,7 @@ Public Class frmCILAS_Wizard
         End If
 
         If stringP <> "" Then
-            Stringa &= ". " & stringP
+            Stringa &= If(Stringa = "", "", ". ") & stringP
         End If
 
         ' The scenario's evaluation is refreshed before its SuperBonus ceilings are read in the
