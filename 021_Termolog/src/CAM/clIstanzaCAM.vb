@@ -110,12 +110,12 @@ Namespace CAM
         Public Sub Serialize()
 
             Dim filePath As String = IO.Path.Combine(TERMOLOG.Archivi.ClGlobal.folderTemp, "CAM.xml")
-            Dim writer As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
+            Using writer As New System.IO.FileStream(filePath, System.IO.FileMode.Create)
             Dim x As New System.Xml.Serialization.XmlSerializer(GetType(clIstanzaCAM))
 
             x.Serialize(writer, Me)
             'Il metodo serialize serializza il documento e lo salva nel file specificato
-            writer.Close()
+            End Using
 
         End Sub
 
@@ -129,7 +129,7 @@ Namespace CAM
                 Return Nothing
             End If
             Dim x As New System.Xml.Serialization.XmlSerializer(GetType(clIstanzaCAM))
-            Dim reader As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
+            Using reader As New System.IO.FileStream(filePath, System.IO.FileMode.Open)
             Dim projName As clIstanzaCAM = CType(x.Deserialize(reader), clIstanzaCAM)
             ' Files saved with fewer checks are padded to 21 with ND and empty lists, so index
             ' access stays in range. Longer lists are kept as they are.
@@ -143,8 +143,8 @@ Namespace CAM
                     projName.VerificheNegative.Add(New List(Of String))
                 End While
             End If
-            reader.Close()
             Return projName
+            End Using
         End Function
 
     End Class
