@@ -463,6 +463,7 @@ Public Class ctrCAM
                 If ControllaAbilitazione(clCAM.CRITERI_CAM.Prestazione_Top_2_3_2) AndAlso ControllaAbilitazione(clCAM.CRITERI_CAM.Prestazione_Top_2_4_2) Then
                     Me.StepProgress.Progress.Value = 0
                     Application.DoEvents()
+                    ultimoCriterioCalcolato = If(Archivi.ClGlobal.prog.DataDIA_CAM2022, clCAM.CRITERI_CAM.Prestazione_Top_2_4_2, clCAM.CRITERI_CAM.Prestazione_Top_2_3_2)
                     Calcola_DinamicoOrario()
                 End If
             End If
@@ -1095,7 +1096,7 @@ Public Class ctrCAM
         ' Removes the second row of the table that CreazioneTabelle has just rebuilt.
         CtrRisultati.Grid_Base(criterio).Grid.Rows.RemoveRange(1, 1)
 
-        If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiSistemi_BACS Then
+        If Not Archivi.ClGlobal.prog.EdificioNonDotatoDiSistemi_BACS AndAlso istanzaCAM.BACS IsNot Nothing Then
 
             Dim Output = Archivi.ClGlobal.prog.BACS.Output
 
@@ -1123,8 +1124,8 @@ Public Class ctrCAM
 
             Output = Nothing
 
-            ' No failed service means Verificato. A building declared without BACS gets ND
-            ' instead.
+            ' No failed service means Verificato. A building declared without BACS, or without
+            ' stored BACS data, gets ND instead.
             istanzaCAM.StatoVerifiche(criterio) = IIf(errori.Count = 0, clBonusFiscali.STATO_VERIFICA.Verificato, clBonusFiscali.STATO_VERIFICA.NonVerificato)
 
         Else
