@@ -550,6 +550,7 @@ Public Class frmTop
 
         RigaSottoGrigioScuro(GridControlRisultati, nRiga - 1, E_COLONNA_TOP.Data)
 
+        Grid_ChiudiRiga(GridControlRisultati, nRiga - 1, nColonneTotali, backColor_Grigio)
         Grid_ChiudiRiga(GridControlRisultati, nRiga, nColonneTotali, backColor_Grigio)
 
     End Sub
