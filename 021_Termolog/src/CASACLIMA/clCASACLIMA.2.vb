@@ -223,12 +223,13 @@ Namespace CASACLIMA
 
 		Public Sub ReadXml(reader As System.Xml.XmlReader) Implements System.Xml.Serialization.IXmlSerializable.ReadXml
 			If reader.Name = "finestre" Then
+				Dim vuoto As Boolean = reader.IsEmptyElement
 				reader.ReadStartElement("finestre")
 				' Starts from an empty array so that the ReDim below has something to grow.
 				If finestra Is Nothing Then finestra = New clCASACLIMAFinestra() {}
 				' Each window's ReadXml consumes its whole element, which moves the reader on to
 				' the next sibling. The loop stops at the first element not named "finestra".
-				While reader.Name = "finestra"
+				While Not vuoto AndAlso reader.Name = "finestra"
 					' Grows the array by one slot per window: with Count = 2, ReDim gives indices
 					' 0..2 and the new window goes at index 2. Existing entries are kept, so
 					' reading into an object that already holds windows appends rather than
@@ -237,13 +238,13 @@ Namespace CASACLIMA
 					finestra(finestra.Count - 1) = New clCASACLIMAFinestra
 					finestra(finestra.Count - 1).ReadXml(reader)
 				End While
-				reader.ReadEndElement()
+				If Not vuoto Then reader.ReadEndElement()
 			End If
 		End Sub
 
 		Public Sub WriteXml(writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
 			writer.WriteStartElement("finestre")
-			For Each el As clCASACLIMAFinestra In finestra
+			For Each el As clCASACLIMAFinestra In If(finestra, New clCASACLIMAFinestra() {})
 				el.WriteXml(writer)
 			Next
 			writer.WriteEndElement()

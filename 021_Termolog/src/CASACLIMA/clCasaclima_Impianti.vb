@@ -321,13 +321,12 @@ Namespace CASACLIMA
         End Sub
 
         ''' <summary>
-        ''' The array must be set before writing, because For Each over Nothing throws. An empty
-        ''' array writes an empty "stratigrafie" element.
+        ''' An unset or empty array writes an empty "stratigrafie" element.
         ''' </summary>
         Public Sub WriteXml(writer As System.Xml.XmlWriter) Implements Xml.Serialization.IXmlSerializable.WriteXml
             writer.WriteStartElement("stratigrafie")
 
-            For Each strat In stratigrafia
+            For Each strat In If(stratigrafia, New clCASACLIMAStratigrafia() {})
                 strat.WriteXml(writer)
             Next
 
