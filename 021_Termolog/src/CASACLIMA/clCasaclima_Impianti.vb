@@ -306,6 +306,11 @@ Namespace CASACLIMA
         ''' </summary>
         Public Sub ReadXml(reader As System.Xml.XmlReader) Implements Xml.Serialization.IXmlSerializable.ReadXml
             If reader.Name = "stratigrafie" Then
+                If stratigrafia Is Nothing Then stratigrafia = New clCASACLIMAStratigrafia() {}
+                If reader.IsEmptyElement Then
+                    reader.Read()
+                    Exit Sub
+                End If
                 reader.ReadStartElement("stratigrafie")
 
                 Do While (reader.Name = "stratigrafia")
