@@ -28,7 +28,7 @@ Public Class clCASACLIMA_PRO
     End Enum
 
     ''' <summary>
-    ''' Returns False only when the template is missing; other failures are skipped by On Error
+    ''' Returns False when the template is missing or the old output cannot be deleted; other failures are skipped by On Error
     ''' Resume Next and still return True.
     ''' </summary>
     Public Function Stampa(Optional ByVal progress As RensaTra.Controlli.LogicalProgress = Nothing, Optional ByVal stato As Label = Nothing) As Boolean
@@ -41,6 +41,7 @@ Public Class clCASACLIMA_PRO
         ' this run's save.
         If IO.File.Exists(fileOutput) Then
             IO.File.Delete(fileOutput)
+            If IO.File.Exists(fileOutput) Then Return False
         End If
         ProgressBar = progress
         LabelStato = stato
