@@ -217,10 +217,11 @@ Public Class clCASACLIMA_PRO_Porte
 
 		For Each Opaca As Archivi.Elementi.Opaca In ListaOpache
 			If ind >= 6 Then Exit For
-			' Only structures toward ALTRI_SPAZI get rows here, so a door toward a sunspace is
-			' written only if its structure has that side.
+			' Only structures toward ALTRI_SPAZI or an unheated zone get rows here, so a door toward a sunspace is
+			' written only if its structure has one of those sides.
 			Select Case Archivi.ClGlobal.VERSO_DaStringaAEnum(Opaca.DisperdeVerso)
-				Case Archivi.ClGlobal.E_VERSO.ALTRI_SPAZI
+				Case Archivi.ClGlobal.E_VERSO.ALTRI_SPAZI,
+					 Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
 					With Opaca
 						SettaCella(E_COL_PORTE.Nome, E_RIGA_FINESTRE.PorteZNR + ind, .Nome)
 						SettaCella(E_COL_PORTE.U, E_RIGA_FINESTRE.PorteZNR + ind, .U)
@@ -235,7 +236,8 @@ Public Class clCASACLIMA_PRO_Porte
 		For Each Precalcolata As Archivi.Elementi.Precalcolata In ListaPrecalcolate
 			If ind >= 6 Then Exit For
 			Select Case Archivi.ClGlobal.VERSO_DaStringaAEnum(Precalcolata.DisperdeVerso)
-				Case Archivi.ClGlobal.E_VERSO.ALTRI_SPAZI
+				Case Archivi.ClGlobal.E_VERSO.ALTRI_SPAZI,
+					 Archivi.ClGlobal.E_VERSO.ZONA_NON_RISCALDATA_o_SERRA_SOLARE
 					With Precalcolata
 						SettaCella(E_COL_PORTE.Nome, E_RIGA_FINESTRE.PorteZNR + ind, .Nome)
 						SettaCella(E_COL_PORTE.U, E_RIGA_FINESTRE.PorteZNR + ind, .U)
