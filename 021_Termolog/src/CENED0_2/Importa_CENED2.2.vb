@@ -221,7 +221,7 @@ Partial Public Class Importa_CENED2
                 Else
                     apporto.AggettoOrizzontale_a = 0
                     apporto.AggettoOrizzontale_b = DictOmbr(dispersione.rifOmbre).input.b_o
-                    apporto.AggettoOrizzontale_H = apporto.AggettoOrizzontale_a * 2
+                    apporto.AggettoOrizzontale_H = DictOmbr(dispersione.rifOmbre).input.a_o * 2
                 End If
 
                 apporto.writeOnDB(Nothing, ClGlobal.File_DB)
@@ -246,7 +246,7 @@ Partial Public Class Importa_CENED2
                 Else
                     apporto.AggettoVerticale_c = 0
                     apporto.AggettoVerticale_d = DictOmbr(dispersione.rifOmbre).input.d_f_sx
-                    apporto.AggettoVerticale_B = apporto.AggettoVerticale_c * 2
+                    apporto.AggettoVerticale_B = DictOmbr(dispersione.rifOmbre).input.c_f_sx * 2
                 End If
 
                 apporto.writeOnDB(Nothing, ClGlobal.File_DB)
@@ -271,7 +271,7 @@ Partial Public Class Importa_CENED2
                 Else
                     apporto.AggettoVerticale_c = 0
                     apporto.AggettoVerticale_d = DictOmbr(dispersione.rifOmbre).input.d_f_dx
-                    apporto.AggettoVerticale_B = apporto.AggettoVerticale_c * 2
+                    apporto.AggettoVerticale_B = DictOmbr(dispersione.rifOmbre).input.c_f_dx * 2
                 End If
 
                 apporto.writeOnDB(Nothing, ClGlobal.File_DB)
