@@ -358,12 +358,12 @@ Partial Public Class Importa_CENED2
     End Function
 
     Public Function Deserializeoutput(ByVal filePath As String) As datiOutput
-        ' Every error is swallowed. If Deserialize fails, data keeps the empty instance made above
-        ' and that empty object is returned.
+        ' Every error is swallowed. If Deserialize fails, data stays Nothing and Nothing is
+        ' returned.
         On Error Resume Next
         Dim ret As New datiOutput
-        ' A missing file yields an empty datiOutput rather than Nothing, so callers cannot tell it
-        ' apart from a failed read.
+        ' A missing file yields an empty datiOutput rather than Nothing, while a failed read yields
+        ' Nothing.
         If Not File.Exists(filePath) Then Return ret
         Dim validationErrors As New StringBuilder()
 
@@ -371,7 +371,7 @@ Partial Public Class Importa_CENED2
             ' This consumes the root start tag, so the serializer reads datiOutput from the first
             ' child element, not from the root itself.
             reader.ReadStartElement()
-            Dim data As New datiOutput
+            Dim data As datiOutput = Nothing
             Dim file_output As New XmlSerializer(GetType(datiOutput))
             data = file_output.Deserialize(reader)
 
