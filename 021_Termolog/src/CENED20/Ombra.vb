@@ -286,9 +286,8 @@ Namespace CENED20
 		''' Preparazione del file XML da inviare a CENED caricando in memoria il risulato previsto.
 		''' </summary>
 		Public Sub ToXML_Cened20(nomefilexmlIN As String)
-			' Errors are swallowed here too, including a failed file write, so the caller gets no
-			' sign that the file was not produced.
-			On Error Resume Next
+			' Errors, including a failed file write, reach the caller.
+			On Error GoTo 0
 
 			Dim SB As New StringBuilder
 
@@ -355,9 +354,9 @@ Namespace CENED20
 		''' </summary>
 		Public Sub RetrieveFromDB(cnn As SqlCeConnection, idZone As List(Of Integer), idZoneNon As List(Of Integer))
 
-			' Errors are swallowed, so a failing query or row can leave the list partly filled
-			' without notice.
-			On Error Resume Next
+			' A failing query or row raises the error to the caller, after releasing the reader and
+			' any connection opened here.
+			On Error GoTo ErroreCaricamento
 
 			Dim _clDisp As clDispersione_11300
 			Dim _clOmb As Ombra
@@ -493,6 +492,12 @@ Namespace CENED20
 				clHelperDBSqlCE.ChiudiDB(cnn)
 				cnn = Nothing
 			End If
+			Exit Sub
+
+ErroreCaricamento:
+			If drLocale IsNot Nothing AndAlso drLocale.IsClosed = False Then drLocale.Close()
+			If _closeFlagCnn AndAlso cnn IsNot Nothing Then clHelperDBSqlCE.ChiudiDB(cnn)
+			Throw Err.GetException()
 
 		End Sub
 
