@@ -1206,13 +1206,13 @@ Namespace CENED20
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoDiffusoreH", Str(TipoDiffusoreH))
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoPosImpiantoH", Str(TipoPosizioneH))
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoRegolazioneH", Str(TipoRegolatoreH))
-            ' Fan code 1 writes only the extract rate, code 2 only the supply rate, and codes 3
-            ' and 4 write both.
-            If TipoVentilatoreH >= 2 Then
+            ' Fan codes 1 and 2 write only the extract rate, code 3 only the supply rate, and
+            ' code 4 writes both.
+            If TipoVentilatoreH >= 3 Then
                 ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_sup_h", Str(qve_supH))
             End If
 
-            If TipoVentilatoreH <> 2 Then
+            If TipoVentilatoreH <> 3 Then
                 ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_ext_h", Str(qve_extH))
             End If
 
@@ -1236,9 +1236,9 @@ Namespace CENED20
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoPosImpiantoC", Str(TipoPosizioneC))
 
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoRegolazioneC", Str(TipoRegolatoreC))
-            If TipoVentilatoreC >= 2 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_sup_c", Str(qve_supC))
+            If TipoVentilatoreC >= 3 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_sup_c", Str(qve_supC))
 
-            If TipoVentilatoreC <> 2 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_ext_c", Str(qve_extC))
+            If TipoVentilatoreC <> 3 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_ext_c", Str(qve_extC))
 
             If TipoVentC = 4 Then
                 'flagImpiantoTuttaAriaC
@@ -1255,9 +1255,9 @@ Namespace CENED20
             '        sistemaImpiantiVentilazione ='SI'   
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoVentilatoreSoloV", Str(TipoVentilatoreV))
             ClCENED_Plus_2_0.ToXML_Argomento(builer, "tipoRegolazioneSoloV", Str(TipoRegolatoreV))
-            If TipoVentilatoreV >= 2 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_sup_soloV", Str(qve_supV))
+            If TipoVentilatoreV >= 3 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_sup_soloV", Str(qve_supV))
 
-            If TipoVentilatoreV <> 2 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_ext_soloV", Str(qve_extV))
+            If TipoVentilatoreV <> 3 Then ClCENED_Plus_2_0.ToXML_Argomento(builer, "v_a_ext_soloV", Str(qve_extV))
 
         End If
 
@@ -1278,6 +1278,7 @@ Namespace CENED20
         ClCENED_Plus_2_0.ToXML_Chiudi(builer)
 
         ' WriteAllText replaces any existing file with this content.
+        On Error GoTo 0
         System.IO.File.WriteAllText(nomefilexmlIN, builer.ToString())
 
     End Sub
