@@ -61,6 +61,7 @@ Namespace CENED20
             Avvia(java)
 
             If frm IsNot Nothing Then frm.Dispose()
+            frm = Nothing
             If Not silente Then
                 frm = New frmStatus
                 frm.AnnullaAbilitato = True
@@ -107,6 +108,8 @@ Namespace CENED20
             nomeJRM = java
             LoggaProcessoCENED("percorso motore " & nomeJRM)
 
+            Chiudi()
+
             ' Clearing Disposed lets Chiudi act on the new process.
             Disposed = False
             Processo = New System.Diagnostics.Process
@@ -117,13 +120,21 @@ Namespace CENED20
             LoggaProcessoCENED("FileName: " & Processo.StartInfo.FileName)
             LoggaProcessoCENED("Arguments: " & Processo.StartInfo.Arguments)
 
+            Err.Clear()
             Processo.Start()
+            If Err.Number <> 0 Then
+                LoggaProcessoCENED("start del processo non riuscito: " & Err.Description)
+                Chiudi()
+                Exit Sub
+            End If
 
             LoggaProcessoCENED("start del processo")
         End Sub
 
         Private Sub TestaMotore()
             On Error Resume Next
+
+            If Processo Is Nothing Then Exit Sub
 
             Timer.Avvia()
 
