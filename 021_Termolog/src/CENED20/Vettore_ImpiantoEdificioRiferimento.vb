@@ -343,7 +343,11 @@ Namespace CENED20
         ''' </summary>
         Private Function GetValori(dati As DataTable, variabile As String) As List(Of String)
             'RESITUISCE I VALORI USANDO Tipo COME FILTRO
-            Return clCENED_Log_csv.GetValori(dati, String.Empty, variabile, New KeyValuePair(Of String, String)("INDICE", CStr(CInt(Tipo))))
+            Try
+                Return clCENED_Log_csv.GetValori(dati, String.Empty, variabile, New KeyValuePair(Of String, String)("INDICE", CStr(CInt(Tipo))))
+            Catch
+                Return Nothing
+            End Try
         End Function
 
     End Class
