@@ -30,8 +30,9 @@ Namespace CENED20
                     If clVMC Is Nothing AndAlso clVMCpdf Is Nothing AndAlso clTermico Is Nothing Then Continue For
 
                     ' The room is kept when VMC or VMCPDF or TERMICO has boolHoPortataDiretta set.
-                    If Not (clVMC.boolHoPortataDiretta = False AndAlso clVMCpdf.boolHoPortataDiretta = False) OrElse _
-                        clTermico.boolHoPortataDiretta Then
+                    If (clVMC IsNot Nothing AndAlso clVMC.boolHoPortataDiretta) OrElse _
+                        (clVMCpdf IsNot Nothing AndAlso clVMCpdf.boolHoPortataDiretta) OrElse _
+                        (clTermico IsNot Nothing AndAlso clTermico.boolHoPortataDiretta) Then
 
                         oPortata = New Portata
                         oPortata.CaricaDatiLocale(locale, Zona, True, 0)
