@@ -213,7 +213,7 @@ Partial Module md_CENED_Plus
         ElseIf Nome.StartsWith("B") Then
             ponte.Categoria = "COPERTURE"
 
-        ElseIf Nome.StartsWith("S") And Not Nome.StartsWith("SC") Then
+        ElseIf Nome.StartsWith("S") And Not Nome.StartsWith("SC") And Not Nome.StartsWith("SV") Then
             ponte.Categoria = "SERRAMENTI"
         ElseIf Nome.StartsWith("SC") Then
             ponte.Categoria = "PAVIMENTI SU TERRENO"
