@@ -72,15 +72,15 @@ Partial Module md_CENED_Plus
                 ' Crono numbers the records in this fixed order: obstruction, horizontal overhang,
                 ' vertical fin. When one is absent, the later ones take lower numbers.
                 crono += 1
-                If finestra.ostruzioni.x <> "" Then
+                If finestra.ostruzioni.x <> "" AndAlso Val(finestra.ostruzioni.x) > 0 Then
                     angolo = Val(finestra.ostruzioni.x)
                 Else
                     d = Val(finestra.ostruzioni.d)
                     h = Val(finestra.ostruzioni.h)
                     ' Converts to degrees. For example, h = 3 and d = 3 give 45. With d = 0 the
-                    ' Double division gives Infinity and Atan gives 90. With d and h both 0 the
-                    ' result is NaN.
-                    angolo = 180 / PI * Atan(h / d)
+                    ' Double division gives Infinity and Atan gives 90. With h = 0 the
+                    ' result is 0.
+                    angolo = If(h = 0, 0, 180 / PI * Atan(h / d))
                 End If
 
                 Dim apporto As New Archivi.clApportoSolare
@@ -107,7 +107,7 @@ Partial Module md_CENED_Plus
                 Dim aggetto_a As Double  'angolo
                 Dim aggetto_b As Double  'larghezza
                 Dim aggetto_H As Double 'distanza
-                If finestra.aggetti_orizzontali.a <> "" Then
+                If finestra.aggetti_orizzontali.a <> "" AndAlso Val(finestra.aggetti_orizzontali.a) > 0 Then
                     aggetto_a = Val(finestra.aggetti_orizzontali.a)
                     ' The angle branch gives b/H = tan(a)/2 and the d/h branch gives d/(2h), so
                     ' they agree when tan(a) = d/h. For example, a = 45 gives b = 1, H = 2, the
@@ -141,7 +141,7 @@ Partial Module md_CENED_Plus
                 Dim aggetto_a As Double  'angolo
                 Dim aggetto_b As Double  'larghezza
                 Dim aggetto_H As Double 'distanza
-                If finestra.aggetti_verticali.b <> "" Then
+                If finestra.aggetti_verticali.b <> "" AndAlso Val(finestra.aggetti_verticali.b) > 0 Then
                     aggetto_a = Val(finestra.aggetti_verticali.b)
                     ' The angle branch gives b/H = tan(b) and the d/h branch gives d/h. For
                     ' example, 30 degrees gives b ≈ 0.577 and H = 1.
@@ -230,14 +230,14 @@ Partial Module md_CENED_Plus
             ' and h both non-empty).
             If finestra.ostruzioni.x <> "" AndAlso Val(finestra.ostruzioni.x) > 0 OrElse (finestra.ostruzioni.d <> "" And finestra.ostruzioni.h <> "") Then
                 crono += 1
-                If finestra.ostruzioni.x <> "" Then
+                If finestra.ostruzioni.x <> "" AndAlso Val(finestra.ostruzioni.x) > 0 Then
                     angolo = Val(finestra.ostruzioni.x)
                 Else
                     d = Val(finestra.ostruzioni.d)
                     h = Val(finestra.ostruzioni.h)
                     ' Converts to degrees. For example, h = 3 and d = 3 give 45. With d = 0 the
-                    ' result is 90.
-                    angolo = 180 / PI * Atan(h / d)
+                    ' result is 90, with h = 0 it is 0.
+                    angolo = If(h = 0, 0, 180 / PI * Atan(h / d))
                 End If
 
                 Dim apporto As New Archivi.clApportoSolare
@@ -261,7 +261,7 @@ Partial Module md_CENED_Plus
                 Dim aggetto_a As Double  'angolo
                 Dim aggetto_b As Double  'larghezza
                 Dim aggetto_H As Double 'distanza
-                If finestra.aggetti_orizzontali.a <> "" Then
+                If finestra.aggetti_orizzontali.a <> "" AndAlso Val(finestra.aggetti_orizzontali.a) > 0 Then
                     aggetto_a = Val(finestra.aggetti_orizzontali.a)
                     ' The angle branch gives b/H = tan(a)/2 and the d/h branch gives d/(2h), which
                     ' agree when tan(a) = d/h.
@@ -294,7 +294,7 @@ Partial Module md_CENED_Plus
                 Dim aggetto_a As Double  'angolo
                 Dim aggetto_b As Double  'larghezza
                 Dim aggetto_H As Double 'distanza
-                If finestra.aggetti_verticali.b <> "" Then
+                If finestra.aggetti_verticali.b <> "" AndAlso Val(finestra.aggetti_verticali.b) > 0 Then
                     aggetto_a = Val(finestra.aggetti_verticali.b)
                     ' Both branches give b/H = tan(angle) = d/h.
                     aggetto_H = 1 'distanza
