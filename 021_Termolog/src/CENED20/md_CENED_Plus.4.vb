@@ -274,10 +274,11 @@ Partial Module md_CENED_Plus
             nuovaPrecalcolata.Nome = parete.descrizione_parete
             nuovaPrecalcolata.Codice = s.codice
             nuovaPrecalcolata.ValoreRicavatoDa = "XML CENED"
-            ' Conductance takes precedence over transmittance and is inverted. Example: 2.5 gives
+            ' Transmittance takes precedence. Conductance is used only when transmittance is empty,
+            ' and is inverted. Example: 2.5 gives
             ' U 0.4. A non-numeric value gives Val 0, and Double division by zero yields Infinity
             ' rather than an error.
-            If s.conduttanza <> "" Then
+            If s.conduttanza <> "" AndAlso s.trasmittanza = "" Then
                 nuovaPrecalcolata.U = 1 / Val(s.conduttanza)
             Else
                 nuovaPrecalcolata.U = Val(s.trasmittanza)
