@@ -51,7 +51,7 @@ Partial Module md_CENED_Plus
             Dim dr1 As SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
             ' Only materials whose tipo is not 0 add to the sum; each adds Mua times thickness
             ' divided by 2e-10. For example, Mua 1e-11 with thickness 0.2 adds 0.01.
-            If dr1("tipo") <> 0 Then
+            If dr1.Read() AndAlso dr1("tipo") <> 0 Then
                 Struttura_PermeabilitaAlVapore += (dr1("Mua") * dr("spessore")) / 2.0E-10
             End If
             dr1.Close()
@@ -67,12 +67,12 @@ Partial Module md_CENED_Plus
         ' database file under FolderTemp.
         Dim conn As SqlServerCe.SqlCeConnection = Archivi.ClGlobal.ApriConnessioneDB(False)
         Using cmd = conn.CreateCommand()
-            cmd.CommandText = "SELECT IDMateriale FROM Struttura_Def WHERE IDStruttura = " & IDStru
+            cmd.CommandText = "SELECT IDMateriale,Spessore FROM Struttura_Def WHERE IDStruttura = " & IDStru
             Dim dr As SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
             Do While dr.Read()
-                cmd.CommandText = "SELECT Mua,Spessore FROM Materiali WHERE IDMateriale = " & dr(0)
+                cmd.CommandText = "SELECT Mua,Spessore,tipo FROM Materiali WHERE IDMateriale = " & dr(0)
                 Dim dr1 As SqlServerCe.SqlCeDataReader = cmd.ExecuteReader
-                If dr1("tipo") <> 0 Then
+                If dr1.Read() AndAlso dr1("tipo") <> 0 Then
                     Struttura_PermeabilitaAlVaporeSQL64 += (dr1(0) * dr(1)) / 2.0E-10
                 End If
                 dr1.Close()
