@@ -238,7 +238,7 @@ Partial Module md_CENED_Plus
     Public Sub ImportaMaterialiCENED()
 
         'importa file csv come database degli elementi passato
-        Dim path As String = ("C:\Users\utente\Desktop\EpiX5\Cened_20\materiali.csv")
+        Dim path As String = System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "EpiX5\Cened_20\materiali.csv")
         Dim row As String()
         Dim delimitatore As String = ","
         ' No error trap here, so a missing file throws. Using closes the file even when parsing
