@@ -162,6 +162,7 @@ Namespace CENED20
             Dim mcFACCIATAaree As New Dictionary(Of String, Double)
             Dim finestratest2 As New Dictionary(Of String, Integer)
             Dim finestratest As New Dictionary(Of String, Double)
+            Dim finestratestSolare As New Dictionary(Of String, Double)
 
             Dim frmSt As frmStatus
             frmSt = New frmStatus
@@ -391,11 +392,13 @@ Namespace CENED20
                                 'leggo da dictionary
                                 IDPrecalcolata = finestratest2(p.descrizione_parete)
                                 du = finestratest(p.descrizione_parete)
+                                ei = finestratestSolare(p.descrizione_parete)
                             Else
                                 'altrimenti creo precalcolata
                                 IDPrecalcolata = CreaFinestra(p, Progetto, folderTemp, du, ei)
                                 finestratest2.Add(p.descrizione_parete, IDPrecalcolata)
                                 finestratest.Add(p.descrizione_parete, du)
+                                finestratestSolare.Add(p.descrizione_parete, ei)
                             End If
 
                             'aggiungo al dictionay
@@ -544,16 +547,17 @@ Namespace CENED20
                                 du = areeopache(CInt(Val(elementoopaco.parete)))
                                 disp = CreaDispersioneOpaca(Progetto, folderTemp, idparete, du, descrparete, myIDZona, myIDLocale, elementoopaco)
 
-                                If verso = "Esterno" Then
+                                If verso = "Esterno" AndAlso index0_serra <> 3 Then
                                     disp.Verso = "Esterno"
                                     'qui inserisco mettere la percentuale per la parete opachi!!!
-                                    If schermosolare.ContainsKey(CInt(Val(elementoopaco.numero))) Then disp.schermo_OpacaPrecalcolata = schermosolare(CInt(Val(elementoopaco.numero)))
+                                    If schermosolare.ContainsKey(CInt(Val(elementoopaco.parete))) Then disp.schermo_OpacaPrecalcolata = schermosolare(CInt(Val(elementoopaco.parete)))
                                     listaDispersioni.Add(disp)
                                 Else
                                     If index0_serra = 3 Then
                                         disp.Verso = "Esterno"
                                         disp.IDLocale = 0
                                         disp.IDZona = myIDZona
+                                        If verso = "Esterno" AndAlso schermosolare.ContainsKey(CInt(Val(elementoopaco.parete))) Then disp.schermo_OpacaPrecalcolata = schermosolare(CInt(Val(elementoopaco.parete)))
                                         listaDispersioniAmbientiNonRiscaldati.Add(disp)
 
                                     Else
@@ -716,7 +720,11 @@ Namespace CENED20
                                         Dim index00 As Integer
 
                                         index00 = CInt(IIf(elementoTrasparente.ambiente_circostante <> "", Val(elementoTrasparente.ambiente_circostante), Val(elementoTrasparente.zona_ambiente_circostante)))
-                                        disp.Verso = zonanonriscaldata(index00)
+                                        If index00 = 0 Then
+                                            disp.Verso = "Esterno"
+                                        Else
+                                            disp.Verso = zonanonriscaldata(index00)
+                                        End If
                                     Else
                                         disp.Verso = verso_serra
                                     End If
@@ -742,9 +750,13 @@ Namespace CENED20
                                         If index0_serra = 1 Then
                                             Dim index00 As Integer
                                             index00 = CInt(IIf(elementoTrasparente.ambiente_circostante <> "", Val(elementoTrasparente.ambiente_circostante), Val(elementoTrasparente.zona_ambiente_circostante)))
-                                            disp.Verso = zonanonriscaldata(index00)
+                                            If index00 = 0 Then
+                                                disp.Verso = "Esterno"
+                                            Else
+                                                disp.Verso = zonanonriscaldata(index00)
 
-                                            TERMOLOG.Archivi.Elementi.Precalcolata.ImpostaVerso(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), idparete, "Zona non riscaldata")
+                                                TERMOLOG.Archivi.Elementi.Precalcolata.ImpostaVerso(Strumenti.Programma.Nome_dbRelazioneCorrente(folderTemp), idparete, "Zona non riscaldata")
+                                            End If
                                         Else
                                             disp.Verso = verso_serra
                                         End If
@@ -799,7 +811,7 @@ Namespace CENED20
                 End If
 
                 listaDispersioni(i).indexMaggPonteTermico11300 = 0
-                listaDispersioni(i).PercMaggiorazionePT = 0
+                If Progetto.boolAnalitico_PontiTermici Then listaDispersioni(i).PercMaggiorazionePT = 0
 
                 'NB: Aggiorno la relazione tra IdZona e GUID_UI
                 If statoZoneNonRiscaldate.ContainsKey(listaDispersioni(i).IDZona) Then
@@ -844,7 +856,7 @@ Namespace CENED20
 
                 listaDispersioniAmbientiNonRiscaldati(i).Crono = crono2
                 listaDispersioniAmbientiNonRiscaldati(i).indexMaggPonteTermico11300 = 0
-                listaDispersioniAmbientiNonRiscaldati(i).PercMaggiorazionePT = 0
+                If Progetto.boolAnalitico_PontiTermici Then listaDispersioniAmbientiNonRiscaldati(i).PercMaggiorazionePT = 0
                 listaDispersioniAmbientiNonRiscaldati(i).WriteOnDB(connection, True)
             Next
 
