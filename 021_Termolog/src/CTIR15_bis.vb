@@ -397,9 +397,9 @@ Public Class CTIR15_bis
                         Select Case Anni
                             Case E_ANNI.ANNI_1976_1985                                  ' 1976  1985
                                 Prospetto4(0) = 1.22
-                                Prospetto4(1) = 1.0
-                                Prospetto4(2) = 0.95
-                                Prospetto4(3) = 0.9
+                                Prospetto4(1) = 1.17
+                                Prospetto4(2) = 1.1
+                                Prospetto4(3) = 0.98
                             Case E_ANNI.ANNI_1986_1991                                  ' 1986  1991
                                 Prospetto4(0) = 0.93
                                 Prospetto4(1) = 0.9
