@@ -265,7 +265,7 @@ Public Class Cilas
                 CCIAA_Numero = reader.ReadElementContentAsString
                 CodiceFiscaleAzienda = reader.ReadElementContentAsString()
                 ' ReadElementContentAsBoolean accepts only xsd:boolean text such as "true" or
-                ' "false". It relies on salva lowering the "True"/"False" that WriteXml produces.
+                ' "false", which is what WriteXml produces.
                 Incaricato = reader.ReadElementContentAsBoolean
                 Unifamiliare = reader.ReadElementContentAsBoolean
                 Plurifamiliare = reader.ReadElementContentAsBoolean
@@ -331,12 +331,11 @@ Public Class Cilas
             writer.WriteElementString("a36", CCIAA_Provincia)
             writer.WriteElementString("a37", CCIAA_Numero)
             writer.WriteElementString("a38", CodiceFiscaleAzienda)
-            ' Boolean-to-String conversion gives "True"/"False". salva rewrites them to lowercase
-            ' so ReadXml can parse them.
-            writer.WriteElementString("a39", Incaricato)
-            writer.WriteElementString("a40", Unifamiliare)
-            writer.WriteElementString("a41", Plurifamiliare)
-            writer.WriteElementString("a42", Preferito)
+            ' XmlConvert gives "true"/"false" so ReadXml can parse them.
+            writer.WriteElementString("a39", XmlConvert.ToString(Incaricato))
+            writer.WriteElementString("a40", XmlConvert.ToString(Unifamiliare))
+            writer.WriteElementString("a41", XmlConvert.ToString(Plurifamiliare))
+            writer.WriteElementString("a42", XmlConvert.ToString(Preferito))
             ' Bytes are written as decimal text, e.g. 255 as "255".
             writer.WriteElementString("a43", ColoreA.ToString)
             writer.WriteElementString("a44", ColoreR.ToString)
@@ -458,7 +457,7 @@ Public Class Cilas
     Public Sub WriteXml(writer As System.Xml.XmlWriter) Implements System.Xml.Serialization.IXmlSerializable.WriteXml
         writer.WriteStartElement("cilas")
         writer.WriteElementString("a0", AnnoCostruzione.ToString)
-        writer.WriteElementString("a1", Condominio)
+        writer.WriteElementString("a1", XmlConvert.ToString(Condominio))
         writer.WriteElementString("a2", Condominio_nome)
         writer.WriteElementString("a3", Condominio_codiceFiscale)
         ' The enum is stored as its integer value, e.g. PROPRIETARI as "2".
@@ -467,8 +466,8 @@ Public Class Cilas
         ' a8 and a9 appear again below for list counts. ReadXml ignores names, so only the
         ' position matters.
         writer.WriteElementString("a8", DescrizioneLavori)
-        writer.WriteElementString("a9", Termolog)
-        writer.WriteElementString("a10", haTrainati)
+        writer.WriteElementString("a9", XmlConvert.ToString(Termolog))
+        writer.WriteElementString("a10", XmlConvert.ToString(haTrainati))
 
 
         'ANAGRAFICHE
@@ -512,20 +511,21 @@ Public Class Cilas
     ''' </summary>
     Public Sub carica(nf As String)
 
-        ' Any error is swallowed. Fields read before the failure keep their new values, and later
-        ' ones keep what they had.
-        On Error Resume Next
-
+        ' Any error is passed to the caller. Fields read before the failure keep their new values,
+        ' and later ones keep what they had.
         Dim m_xmld As XmlTextReader
         m_xmld = New XmlTextReader(New IO.StreamReader(nf))
-        ' With no resolver, the reader does not fetch external DTDs or entities.
-        m_xmld.XmlResolver = Nothing
-        ' Moves onto the first node. WriteXml emits no XML declaration, so for a file saved by
-        ' salva this is the <cilas> element that ReadXml expects. A declaration or leading
-        ' whitespace would make ReadXml skip the whole file.
-        m_xmld.Read()
-        ReadXml(m_xmld)
-        m_xmld.Close()
+        Try
+            ' With no resolver, the reader does not fetch external DTDs or entities.
+            m_xmld.XmlResolver = Nothing
+            ' Moves onto the first node. WriteXml emits no XML declaration, so for a file saved by
+            ' salva this is the <cilas> element that ReadXml expects. A declaration or leading
+            ' whitespace would make ReadXml skip the whole file.
+            m_xmld.Read()
+            ReadXml(m_xmld)
+        Finally
+            m_xmld.Close()
+        End Try
 
     End Sub
 
@@ -534,9 +534,8 @@ Public Class Cilas
     ''' </summary>
     Public Sub salva(nf As String)
 
-        ' Any error is swallowed, including a failed write or reread, so the file may be left
+        ' Any error, including a failed write, is passed to the caller; the file may be left
         ' partial.
-        On Error Resume Next
 
         Using sr As New IO.StreamWriter(nf)
             Dim m_xmld As XmlTextWriter
@@ -544,17 +543,9 @@ Public Class Cilas
             ' this.
             m_xmld = New XmlTextWriter(sr)
             WriteXml(m_xmld)
-            ' Closing the XML writer flushes its buffer before the file is reread below.
+            ' Closing the XML writer flushes its buffer to the file.
             m_xmld.Close()
         End Using
-
-        ' The reread happens after the Using block so the stream no longer holds the file.
-        Dim hf_in As String = IO.File.ReadAllText(nf)
-        ' Lowercases the Boolean text so ReadElementContentAsBoolean accepts it. The replace
-        ' covers the whole file text, not only the Boolean elements.
-        hf_in = hf_in.Replace("True", "true")
-        hf_in = hf_in.Replace("False", "false")
-        IO.File.WriteAllText(nf, hf_in)
     End Sub
 
 End Class
