@@ -269,7 +269,7 @@ Partial Public Class cl11300_2017
             For Each OUT_SI_COLLEZIONE As clZR_OUTPUT_PerOgni_SI_H_C_2013 In ZR.coll_OUT_PerOgni_SI_C_2013
                 sistemaImpiantistico = SistemiImpiantistici_C.Find(OUT_SI_COLLEZIONE.GUID_SI_H_C)
 
-                If sistemaImpiantistico.IsAeraulicoMistoAriaAcqua = False Then
+                If (sistemaImpiantistico Is Nothing) = False AndAlso sistemaImpiantistico.IsAeraulicoMistoAriaAcqua = False Then
 
                     If (ZR.boolRamificazioni_C_ConPriorita) Then
 
@@ -398,7 +398,7 @@ Partial Public Class cl11300_2017
                                     End If
 
                                     sbProspetto_Debug_ConPriorita.Append("f_i_j: ")
-                                    sbProspetto_Debug_ConPriorita.AppendLine(OUT_SI_COLLEZIONE.f_i_j(i))
+                                    sbProspetto_Debug_ConPriorita.AppendLine(ramificazione.outDISCarichi_2013.f_i_j(i))
 
 
                                     ramificazione.outDISCarichi_2013.Qprimo(i) = OUT_SI_COLLEZIONE.Qprimo(i) * ramificazione.outDISCarichi_2013.f_i_j(i)
