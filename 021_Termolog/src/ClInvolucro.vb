@@ -468,7 +468,6 @@ Public Class clInvolucro
     Protected StopThread As Boolean
 
     Public Sub CaricaDati_e_Calcola(Optional involucro As clInvolucro = Nothing)
-        On Error Resume Next
 
         ' StopThread is reset here because PulisciMemoria sets it to True when the run ends.
         StopThread = False
