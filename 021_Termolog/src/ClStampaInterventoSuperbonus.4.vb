@@ -1001,7 +1001,7 @@ Partial Public Class clStampaInterventoSuperbonus
                     myList.Add(tmp1)
 
                     If Not IsNothing(CenNuova.generatori_XML) Then
-                        For Each _generatore As Archivi.clPompaDiCalore In CenNuova.generatori_XML
+                        For Each _generatore As Archivi.clGeneratoreBase_XML In CenNuova.generatori_XML
 
                             'Mi servo della Centrale termica solo come tramite al Sistema Impiantistico che serve e da cui prendo il tipo di servizio dello stesso
                             For Each Centrale_termica As Archivi.cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
@@ -2023,6 +2023,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         ' multiplied by MaggiorazioneCaratteri. The other two charts take 85 % of
                         ' the page width.
                         Dim scalaImmagine As Object = 100 * ((0.25 * (TXDocument.Sections.GetItem.Format.PageSize.Width * 0.0254)) / (TXImage.Width * 0.026458)) * GestoreTxtControl.MaggiorazioneCaratteri()
+                        TXImage.Dispose()
                         GestoreTxtControl.InserisciImmagine(TXDocument, imageDaInserire, True, CInt(scalaImmagine), CInt(scalaImmagine))
                         ' The image is deleted once inserted, so a later report cannot pick up a
                         ' chart left over from this run.
@@ -2035,6 +2036,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         TXDocument.Selection.Start = field.Start
                         Dim TXImage As System.Drawing.Image = Immagini.CaricaImmagine(imageDaInserire)
                         Dim scalaImmagine As Object = 100 * ((0.85 * (TXDocument.Sections.GetItem.Format.PageSize.Width * 0.0254)) / (TXImage.Width * 0.026458)) * GestoreTxtControl.MaggiorazioneCaratteri()
+                        TXImage.Dispose()
                         GestoreTxtControl.InserisciImmagine(TXDocument, imageDaInserire, True, CInt(scalaImmagine), CInt(scalaImmagine))
                         eliminaFile(imageDaInserire)
                     End If
@@ -2045,6 +2047,7 @@ Partial Public Class clStampaInterventoSuperbonus
                         TXDocument.Selection.Start = field.Start
                         Dim TXImage As System.Drawing.Image = Immagini.CaricaImmagine(imageDaInserire)
                         Dim scalaImmagine As Object = 100 * ((0.85 * (TXDocument.Sections.GetItem.Format.PageSize.Width * 0.0254)) / (TXImage.Width * 0.026458)) * GestoreTxtControl.MaggiorazioneCaratteri()
+                        TXImage.Dispose()
                         GestoreTxtControl.InserisciImmagine(TXDocument, imageDaInserire, True, CInt(scalaImmagine), CInt(scalaImmagine))
                         eliminaFile(imageDaInserire)
                     End If

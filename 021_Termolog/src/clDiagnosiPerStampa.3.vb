@@ -1165,9 +1165,7 @@ Partial Public Class clDiagnosiPerStampa
                     alfields.Add(hfields)
 
                     If Not IsNothing(pCentrale_Dopo.generatori_XML) Then
-                        ' The loop variable's type requires every generator of the new central to
-                        ' be a clPompaDiCalore.
-                        For Each pPompa As Archivi.clPompaDiCalore In pCentrale_Dopo.generatori_XML
+                        For Each pPompa As Archivi.clGeneratoreBase_XML In pCentrale_Dopo.generatori_XML
 
                             For Each pCentrale As Archivi.cl_CentraleTermica In ClGlobal.edificio.CentraliTermiche
                                 If pCentrale.GUID = pPompa.GUID_appartenenza Then
