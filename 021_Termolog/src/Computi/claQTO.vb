@@ -106,6 +106,7 @@ Public Class clQTOs
         ' With no resolver, no external resources are fetched while parsing.
         xr.XmlResolver = Nothing
 
+        xr.MoveToContent()
         ReadXml(xr)
 
         xr.Close()
