@@ -137,7 +137,7 @@ Public Class ctrDiagnosi
             End If
         Next
 
-        Dim cont As Integer = 1
+        Dim cont As Integer = 0
 
         For i As Integer = PanelCalibrazione.Controls.Count - 1 To 0 Step -1
 
@@ -913,7 +913,7 @@ Public Class ctrDiagnosi
             Chartcomb1.Location = New Point(0, gridComb1.Height)
             gridComb2.Location = New Point(0, Chartcomb1.Top + Chartcomb1.Height)
             chartComb2.Location = New Point(0, CInt(IIf(vis2, gridComb2.Top + gridComb2.Height, Chartcomb1.Top + Chartcomb1.Height)))
-            gridComb3.Location = New Point(0, chartComb2.Top + chartComb2.Height)
+            gridComb3.Location = New Point(0, CInt(IIf(vis2, chartComb2.Top + chartComb2.Height, Chartcomb1.Top + Chartcomb1.Height)))
             ChartComb3.Location = New Point(0, CInt(IIf(vis3, gridComb3.Top + gridComb3.Height, chartComb2.Top + chartComb2.Height)))
 
             altezzatotale = Chartcomb1.Top + Chartcomb1.Height
