@@ -60,6 +60,7 @@ Partial Public Class ctrPompaDiCalore
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Process.Start("https://www.vendor.example/faq.aspx?faq=750")
             End If
+            frm.Dispose()
 
         End If
 
