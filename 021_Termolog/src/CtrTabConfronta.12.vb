@@ -209,6 +209,12 @@ Partial Public Class ctrTabConfronta
 
         If bErrore Then
 
+            If Not pProgettoCorrente.IsLombardia Then
+                If pEdificio.CENTRALIZZATO_Riscaldamento Then
+                    pGUID = oldGUID
+                End If
+            End If
+
             Return False
 
         End If
