@@ -830,13 +830,21 @@ Partial Public Class ctrZone
     Dim TEstSelect As Double = GetTZona(True)
     For c As Short = 1 To 24
       If chkTint_Raff.Checked Then
-        aTempInt.Add(CDbl(gridTempInt_Raff(1, c).CellValue))
+        If IsNumeric(gridTempInt_Raff(1, c).Text) Then
+          aTempInt.Add(CDbl(gridTempInt_Raff(1, c).CellValue))
+        Else
+          aTempInt.Add(0)
+        End If
       Else
         aTempInt.Add(TEstSelect)
       End If
 
       If chkTint_Raff.Checked And chkDoppioProfilo_Raff.Checked Then
-        aTempInt2.Add(CDbl(gridTempInt2_Raff(1, c).CellValue))
+        If IsNumeric(gridTempInt2_Raff(1, c).Text) Then
+          aTempInt2.Add(CDbl(gridTempInt2_Raff(1, c).CellValue))
+        Else
+          aTempInt2.Add(0)
+        End If
       Else
         aTempInt2.Add(TEstSelect)
       End If
