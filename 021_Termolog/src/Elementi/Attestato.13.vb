@@ -23,6 +23,8 @@ Partial Public Class Attestato
     ''' The TAG2 values must be the keys built by compilaDatiExtraStruttureER.
     ''' </summary>
     Private Sub aggiornaDatiExtraStruttureER(ByRef istanzaSACE_2016 As SACECertificato2016, TabellaStruttureSACE As List(Of APE_StrutturaSACE))
+        ' No table (the structures could not be read) keeps the earlier choices.
+        If TabellaStruttureSACE Is Nothing Then Exit Sub
 
         ' All eight dictionaries are emptied first, so the table passed in fully replaces the
         ' earlier choices. A structure missing from it loses its saved choice.
@@ -72,8 +74,8 @@ Partial Public Class Attestato
     ''' of aggiornaDatiExtraStruttureER.
     ''' </summary>
     Private Function compilaDatiExtraStruttureER(istanzaSACE_2016 As SACECertificato2016) As List(Of APE_StrutturaSACE)
-        ' Any failing statement is skipped and execution continues with the next one, so the
-        ' method can return a partial list instead of raising an error.
+        ' Any failing statement is skipped and execution continues with the next one. Without an
+        ' open database it returns Nothing, so the saved choices are not written back empty.
         On Error Resume Next
         Dim struttureSACE As New List(Of APE_StrutturaSACE)
         Dim strutturaSACE As APE_StrutturaSACE
@@ -120,6 +122,7 @@ Partial Public Class Attestato
         sceltebas.Add("Solaio in cemento")
 
         Dim cnDB As System.Data.SqlServerCe.SqlCeConnection = termolog.Archivi.clHelperDBSqlCE.getConnection(Strumenti.Programma.Nome_dbRelazioneCorrente(ClGlobal.folderTemp))
+        If cnDB Is Nothing OrElse cnDB.State <> ConnectionState.Open Then Return Nothing
 
         Dim gdCollectionDispersioniRiscaldato As New Termolog.Archivi.Edificio.clCollezioneDispersioni_11300(ClGlobal.prog, ClGlobal.folderTemp)
         gdCollectionDispersioniRiscaldato.RetrieveFromDB_TutteLeDispersioni(cnDB)
