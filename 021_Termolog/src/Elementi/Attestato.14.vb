@@ -137,7 +137,11 @@ Partial Public Class Attestato
             datiaggiuntivi.SezUrbana = istanzaAPE.pagina1.sezione
             datiaggiuntivi.Foglio = istanzaAPE.pagina1.foglio
             datiaggiuntivi.Particella = istanzaAPE.pagina1.particella
-            elencoSub = New SubAlterni
+            If datiaggiuntivi.Subalterni IsNot Nothing Then
+                elencoSub = datiaggiuntivi.Subalterni
+            Else
+                elencoSub = New SubAlterni
+            End If
         Else
             unita.Dati_Aggiuntivi.SezUrbana = istanzaAPE.pagina1.sezione
             unita.Dati_Aggiuntivi.Foglio = istanzaAPE.pagina1.foglio
