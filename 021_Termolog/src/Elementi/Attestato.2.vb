@@ -133,7 +133,9 @@ Partial Public Class Attestato
 
                 ' This fills slot 1 without setting Salva1. A later plant with a qualifying
                 ' generator therefore creates slot 1 again and replaces this record.
-                If CT_H_2013.generatori_XML Is Nothing Then
+                If CT_H_2013.generatori_XML Is Nothing AndAlso Salva1 Then
+                    ' Slot 1 already holds a generator record and is kept.
+                ElseIf CT_H_2013.generatori_XML Is Nothing Then
 
                     '        '///////////
                     '        '////////////IMPIANTO A 11300//////////////////////////////////////////
@@ -332,7 +334,9 @@ Partial Public Class Attestato
             Dati_Impianto = Nothing
             ' An empty list is not turned into Nothing here. It yields no record and no Qgnout for
             ' this plant.
-            If CT_C_2013.generatori_XML Is Nothing Then
+            If CT_C_2013.generatori_XML Is Nothing AndAlso Salva1 Then
+                ' Slot 1 already holds a generator record and is kept.
+            ElseIf CT_C_2013.generatori_XML Is Nothing Then
 
                 '        '///////////
                 '        '////////////IMPIANTO A 11300//////////////////////////////////////////
