@@ -103,7 +103,7 @@ Partial Public Class Attestato
         ' Wind goes only into the renewable groups. Its Pn comes from potenzaNominaleElettrica,
         ' and no year, fuel or registry code is set. There is at most one wind entry, since
         ' centraleElettrica is a single object.
-        If Not IsNothing(pXmlCened.datiInput.certificazione.datiEdificio.impianti.centraliElettriche.centraleElettrica) Then
+        If Not IsNothing(pXmlCened.datiInput.certificazione.datiEdificio.impianti.centraliElettriche) AndAlso Not IsNothing(pXmlCened.datiInput.certificazione.datiEdificio.impianti.centraliElettriche.centraleElettrica) Then
             With pXmlCened.datiInput.certificazione.datiEdificio.impianti.centraliElettriche.centraleElettrica
                 If Not IsNothing(.eolico) Then
                     APE_IMPIANTO = New cl_L90_DATI_DETTAGLIO_IMPIANTO
@@ -271,7 +271,7 @@ Partial Public Class Attestato
                             End Select
                         Else
                             If rifGruppiGeneratoriRisc.Contains(pXmlCened.datiInput.certificazione.datiEdificio.impianti.centraliTermiche(ID_1).id) Then
-                                If Not CT_combinatoConRISC AndAlso (.funzionaInCombinatoSpecified AndAlso (.funzionaInCombinato = Termolog.CENED_2_0.gruppoSolareTermicoTypefunzionaInCombinato.riscACS OrElse .funzionaInCombinato = Termolog.CENED_2_0.gruppoSolareTermicoTypefunzionaInCombinato.risc)) Then
+                                If Not CT_combinatoConRISC Then
                                     If Not RISC_IMPIANTI_ORDINE.ContainsKey(APE_IMPIANTO_SOLARE.Pn) Then : RISC_IMPIANTI_ORDINE.Add(APE_IMPIANTO_SOLARE.Pn, New List(Of cl_L90_DATI_DETTAGLIO_IMPIANTO)) : End If
                                     RISC_IMPIANTI_ORDINE.Item(APE_IMPIANTO_SOLARE.Pn).Add(APE_IMPIANTO_SOLARE.Clone)
                                 End If
