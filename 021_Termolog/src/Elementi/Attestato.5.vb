@@ -91,9 +91,9 @@ Partial Public Class Attestato
         End If
         ' The whole building is printed when GUID is empty or equals the building's own GUID.
         interoEdificio = If(GUID = "", True, (GUID = edificio.GUID))
-        ' The first unit's additional data fill the certificate fields. This needs at least one
-        ' unit in the building.
-        Dim ui As UnitàImmobiliare = CType(edificio.UnitàImmobiliari.Item(0).Clone, UnitàImmobiliare)
+        ' The selected unit's additional data, or the first unit's for the whole building, fill
+        ' the certificate fields. This needs at least one unit in the building.
+        Dim ui As UnitàImmobiliare = CType(If(GUID_UI <> "" AndAlso Not interoEdificio, edificio.UnitàImmobiliari.Find(GUID_UI), edificio.UnitàImmobiliari.Item(0)).Clone, UnitàImmobiliare)
         Dim dati As cl_Dati_Aggiuntivi = ui.Dati_Aggiuntivi
         ' For a whole building with several units, floor and interior number are blanked because
         ' no single unit's values apply. Nothing is turned into "" before substitution.
@@ -521,7 +521,7 @@ Partial Public Class Attestato
                                 ' Heat pumps are added with no check on the calculated values.
                                 Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE
                                     d4 = generatori(idx_G).Pn(False, False)
-                                    EnElRinnovabiliBio.Add(d4)
+                                    EnElRinnovabiliPDC.Add(d4)
 
                                 Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
                                     '26/05/2021 -. CODICE AGGIUNTO
@@ -533,7 +533,7 @@ Partial Public Class Attestato
                                     '26/05/2021 -. CODICE AGGIUNTO
 
                                     d5 = generatori(idx_G).Pn(False, False)
-                                    EnElRinnovabiliPDC.Add(d5)
+                                    EnElRinnovabiliBio.Add(d5)
 
                             End Select
 
@@ -594,7 +594,7 @@ Partial Public Class Attestato
 
                     ' Two rows are for ventilation and lighting, which always take exactly one row
                     ' each. Transport takes its rows when printed, or one "-" row otherwise.
-                    Righe = Righe + (2 + IIf(StampaTabellaImpiantiTRA, dirigenti.Count, 1))
+                    Righe = Righe + (2 + IIf(StampaTabellaImpiantiTRA AndAlso dirigenti.Count > 0, dirigenti.Count, 1))
 
                     ' Rows are counted per block so they match the rows written below, because
                     ' every cell is addressed by row number. A service with matching generators
@@ -718,8 +718,8 @@ Partial Public Class Attestato
                                 ' Here a skipped generator still advances riga_inizio, so its
                                 ' reserved row stays empty inside the summer block. The limit is
                                 ' measured from the block's first row. Example: with the block
-                                ' starting at row 5 and a limit of 3, rows 5 to 8 are written.
-                                If lunghezzalistaimpianti AndAlso riga_inizio > riga_inizio_clima_est + indice_listaimpianti Then
+                                ' starting at row 5 and a limit of 3, rows 5 to 7 are written.
+                                If lunghezzalistaimpianti AndAlso riga_inizio >= riga_inizio_clima_est + indice_listaimpianti Then
                                     riga_inizio = riga_inizio + 1
                                     Continue For
                                 End If
@@ -795,7 +795,7 @@ Partial Public Class Attestato
                                 ' This follows the same rule as the summer block. Skipped DHW
                                 ' generators still consume a row, and the limit is counted from
                                 ' riga_inizio_sanitaria.
-                                If lunghezzalistaimpianti AndAlso riga_inizio > riga_inizio_sanitaria + indice_listaimpianti Then
+                                If lunghezzalistaimpianti AndAlso riga_inizio >= riga_inizio_sanitaria + indice_listaimpianti Then
                                     riga_inizio = riga_inizio + 1
                                     Continue For
                                 End If
@@ -1205,8 +1205,9 @@ Partial Public Class Attestato
                     Dim nomefileImmagine_Certificazione As String = OUTPUT_nomefileImmagine_PrestazioneEnergeticaGlobale_CER(folderTemp, GUID, False)
 
                     Dim sFile As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "tempCert" & Path.GetExtension(nomefileImmagine_Certificazione))
-                    ' The image is copied to a fixed name in the temp folder, so each print
-                    ' overwrites the previous copy.
+                    ' The image is copied to a fixed name in the temp folder, so any earlier copy
+                    ' is removed first.
+                    If File.Exists(sFile) Then File.Delete(sFile)
                     FileCopy(nomefileImmagine_Certificazione, sFile)
 
                     If File.Exists(sFile) Then
@@ -1224,6 +1225,7 @@ Partial Public Class Attestato
                         If heightOriginale > 0 Then
                             perheightfinale = CInt(100 * (heightOriginale / imgTemp.Height))
                         End If
+                        imgTemp.Dispose()
                         imgTemp = Nothing
 
                         GestoreTxtControl.InserisciImmagine(txText, sFile, True, perwidthfinale, perheightfinale)
@@ -1236,6 +1238,7 @@ Partial Public Class Attestato
                     Dim nomefileImmagine_ServiziPresenti As String = OUTPUT_nomefileImmagine_ServiziPresenti(folderTemp, GUID, False)
 
                     Dim sFile As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "tempServ" & Path.GetExtension(nomefileImmagine_ServiziPresenti))
+                    If File.Exists(sFile) Then File.Delete(sFile)
                     FileCopy(nomefileImmagine_ServiziPresenti, sFile)
 
                     If File.Exists(sFile) Then
@@ -1246,6 +1249,7 @@ Partial Public Class Attestato
                         ' The target width is 720 px, so a 1440 px image is scaled to 50 percent
                         ' on both axes.
                         Dim perwidthfinale As Integer = CInt(100 * (widthOriginale / imgTemp.Width))
+                        imgTemp.Dispose()
                         imgTemp = Nothing
 
 
@@ -1258,6 +1262,7 @@ Partial Public Class Attestato
                     Dim nomefileImmagine_Catasto As String = OUTPUT_nomefileImmagine_Catasto(folderTemp, GUID, False)
 
                     Dim sFile As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "tempCat" & Path.GetExtension(nomefileImmagine_Catasto))
+                    If File.Exists(sFile) Then File.Delete(sFile)
                     FileCopy(nomefileImmagine_Catasto, sFile)
 
                     If File.Exists(sFile) Then
@@ -1267,6 +1272,7 @@ Partial Public Class Attestato
                         Dim widthOriginale As Double = 720
                         Dim imgTemp As System.Drawing.Image = TERMOLOG.Strumenti.Immagini.CaricaImmagine(sFile)
                         Dim perwidthfinale As Integer = CInt(100 * (widthOriginale / imgTemp.Width))
+                        imgTemp.Dispose()
                         imgTemp = Nothing
                         GestoreTxtControl.InserisciImmagine(txText, sFile, True, perwidthfinale, perwidthfinale)
                         'FINE AGGIORNAMENTO DIMENSIONI IMMAGINI   [ 18-08-2020 II ]
@@ -1276,6 +1282,7 @@ Partial Public Class Attestato
                     Dim nomefileImmagine_Consumi As String = OUTPUT_nomefileImmagine_PrestazioniEnergeticheImpianti_StimaConsumiEnergia(folderTemp, GUID, False)
 
                     Dim sFile As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, "tempCons" & Path.GetExtension(nomefileImmagine_Consumi))
+                    If File.Exists(sFile) Then File.Delete(sFile)
                     FileCopy(nomefileImmagine_Consumi, sFile)
 
                     If File.Exists(sFile) Then
@@ -1286,6 +1293,7 @@ Partial Public Class Attestato
                         Dim imgTemp As System.Drawing.Image = TERMOLOG.Strumenti.Immagini.CaricaImmagine(sFile)
 
                         Dim perwidthfinale As Integer = CInt(100 * (widthOriginale / imgTemp.Width))
+                        imgTemp.Dispose()
                         imgTemp = Nothing
 
                         GestoreTxtControl.InserisciImmagine(txText, sFile, True, perwidthfinale, perwidthfinale)
@@ -1319,6 +1327,7 @@ Partial Public Class Attestato
 
                         ' The target width is 140 px, so a 280 px image gives 50.
                         Dim perwidthfinale As Integer = CInt(100 * (widthOriginale / imgTemp.Width))
+                        imgTemp.Dispose()
                         imgTemp = Nothing
 
 
