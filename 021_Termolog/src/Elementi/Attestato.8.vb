@@ -306,6 +306,7 @@ Partial Public Class Attestato
                         img = Nothing
                         GestoreTxtControl.InserisciImmagine(txText, immagineCert_temp, True, percImg, percImg_CONTENIMENTOALTEZZA)
                     End If
+                    If IO.File.Exists(immagineCert_temp) = True Then IO.File.Delete(immagineCert_temp)
 
                 Case "Legge90_Immagine_Progetto".ToUpper
                     campoX.Text = ""
@@ -328,6 +329,7 @@ Partial Public Class Attestato
                             img = Nothing
                             GestoreTxtControl.InserisciImmagine(txText, ImmaginePROGETTO_temp, True, percImg, percImg)
                         End If
+                        If IO.File.Exists(ImmaginePROGETTO_temp) = True Then IO.File.Delete(ImmaginePROGETTO_temp)
                     End If
 
                 Case "Legge90_Immagine_ServiziPresenti".ToUpper
@@ -346,6 +348,7 @@ Partial Public Class Attestato
                         img = Nothing
                         GestoreTxtControl.InserisciImmagine(txText, immaginePresenza_temp, True, percImg, percImg)
                     End If
+                    If IO.File.Exists(immaginePresenza_temp) = True Then IO.File.Delete(immaginePresenza_temp)
 
 
 
@@ -364,6 +367,7 @@ Partial Public Class Attestato
                         img = Nothing
                         GestoreTxtControl.InserisciImmagine(txText, immaginePROGETTO_temp, True, percImg, percImg)
                     End If
+                    If IO.File.Exists(immaginePROGETTO_temp) = True Then IO.File.Delete(immaginePROGETTO_temp)
 
 
                 Case "Legge90_Immagine_Fabbricato_Inverno".ToUpper
