@@ -61,7 +61,7 @@ Partial Public Class Attestato
             If prg.Immagine = "" OrElse File.Exists(Path.Combine(folderTemp, prg.Immagine)) = False Then
                 txt.AppendLine(" • Manca la foto nel menù Relazione, o il file non è accessibile.")
             End If
-            If String.IsNullOrEmpty(ui.Dati_Aggiuntivi.InfoMiglioramentoPrestazioneEnergetica_APE_Legge90) Then
+            If ui IsNot Nothing AndAlso String.IsNullOrEmpty(ui.Dati_Aggiuntivi.InfoMiglioramentoPrestazioneEnergetica_APE_Legge90) Then
                 txt.AppendLine(" • Mancano le informazioni sul  miglioramento energetico.")
             End If
         End If
@@ -136,10 +136,10 @@ Partial Public Class Attestato
             If prg.EdificioNonDotatoDiImpianto_RISC_2013 = False And genPr Is Nothing Then
                 txt.AppendLine(" • Impianti: non hai selezionato il generatore di riscaldamento da includere nell'APE")
             End If
-            If prg.EdificioNonDotatoDiImpianto_RAFF_2013 = False AndAlso ui.RAFFassente(ClGlobal.prog) = False AndAlso genCooco Is Nothing Then
+            If prg.EdificioNonDotatoDiImpianto_RAFF_2013 = False AndAlso (ui Is Nothing OrElse ui.RAFFassente(ClGlobal.prog) = False) AndAlso genCooco Is Nothing Then
                 txt.AppendLine(" • Impianti: non hai selezionato il generatore di raffrescamento da includere nell'APE")
             End If
-            If prg.EdificioNonDotatoDiImpianto_ACS_2013 = False AndAlso ui.ACSassente(ClGlobal.prog) = False AndAlso genVm Is Nothing Then
+            If prg.EdificioNonDotatoDiImpianto_ACS_2013 = False AndAlso (ui Is Nothing OrElse ui.ACSassente(ClGlobal.prog) = False) AndAlso genVm Is Nothing Then
                 txt.AppendLine(" • Impianti: non hai selezionato il generatore di produzione dell'acqua calda sanitaria da includere nell'APE")
             End If
         End If
