@@ -448,6 +448,7 @@ Namespace Elementi
             End If
             ''@@@@@   da rinnovabili es. pompa di calore per ACS
             If Not IsNothing(impFerAcs) Then
+                If IsNothing(risultato.fer) Then risultato.fer = New List(Of TabellaImpiantiRiscJSON)
                 Select Case impFerAcs.TipoDiImpianto.ToLower
                     Case "impianto eolico"
                         If Archivi.ClGlobal.edificio.Get_MiniEolici_Attivi(False, "STATODIFATTO").Count > 0 Then
