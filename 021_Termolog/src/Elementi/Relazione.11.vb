@@ -249,7 +249,7 @@ Partial Public Class Relazione
 
                     Dim rigaCategoria As Integer = 3 ' parte da 3 riga
                     ' The row count comes from the number of cold temperatures in TFredda. The
-                    ' CopGue rows and columns are indexed by the same count.
+                    ' CopGue rows are indexed by the same count, and its columns by TCalda.
                     Dim quanteZone As Integer = PompaC.TFredda.Count
                     ' The template holds one data row at row 3, so only Count - 1 rows are added
                     ' after it. With three cold temperatures, two rows are added and rows 3 to 5
@@ -259,14 +259,14 @@ Partial Public Class Relazione
                     ' whatever it already shows.
                     If quanteZone > 0 Then
                         ' Column 1 holds the cold temperature and columns 2 to 9 hold CopGue(iz,
-                        ' 0) to CopGue(iz, 7). Column c gets a value only when TFredda.Count > c -
-                        ' 2, so the grid is Count by Count up to eight columns. Extra columns are
-                        ' not written, but every row is.
+                        ' 0) to CopGue(iz, 7). Column c gets a value only when TCalda.Count > c -
+                        ' 2, so the grid has one row per cold temperature and one column per hot
+                        ' temperature, up to eight columns. Other columns show "-".
                         For iz As Integer = 0 To PompaC.TFredda.Count - 1 ' zone di temperatura fredda
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 1, PompaC.TFredda(iz).ToString("0.0"))
                             Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
-                            If PompaC.TFredda.Count > 0 Then
+                            If PompaC.TCalda.Count > 0 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 2, PompaC.CopGue(iz, 0).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -274,7 +274,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 1 Then
+                            If PompaC.TCalda.Count > 1 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 3, PompaC.CopGue(iz, 1).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -282,7 +282,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 2 Then
+                            If PompaC.TCalda.Count > 2 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 4, PompaC.CopGue(iz, 2).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -290,7 +290,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 3 Then
+                            If PompaC.TCalda.Count > 3 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 5, PompaC.CopGue(iz, 3).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -298,7 +298,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 4 Then
+                            If PompaC.TCalda.Count > 4 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 6, PompaC.CopGue(iz, 4).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -306,7 +306,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 5 Then
+                            If PompaC.TCalda.Count > 5 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 7, PompaC.CopGue(iz, 5).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -314,7 +314,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 6 Then
+                            If PompaC.TCalda.Count > 6 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 8, PompaC.CopGue(iz, 6).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -322,7 +322,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 7 Then
+                            If PompaC.TCalda.Count > 7 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaCategoria, 9, PompaC.CopGue(iz, 7).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             Else
@@ -352,7 +352,7 @@ Partial Public Class Relazione
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 1, PompaC.TFredda(iz).ToString("0.0"))
                             Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
-                            If PompaC.TFredda.Count > 0 Then
+                            If PompaC.TCalda.Count > 0 Then
                                 ' Power values are right aligned, while temperatures and dashes
                                 ' stay centered.
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 2, PompaC.PUtile(iz, 0).ToString("0.000"))
@@ -362,7 +362,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 1 Then
+                            If PompaC.TCalda.Count > 1 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 3, PompaC.PUtile(iz, 1).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
@@ -370,7 +370,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 2 Then
+                            If PompaC.TCalda.Count > 2 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 4, PompaC.PUtile(iz, 2).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
@@ -378,7 +378,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 3 Then
+                            If PompaC.TCalda.Count > 3 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 5, PompaC.PUtile(iz, 3).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
@@ -386,7 +386,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 4 Then
+                            If PompaC.TCalda.Count > 4 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 6, PompaC.PUtile(iz, 4).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
@@ -394,7 +394,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 5 Then
+                            If PompaC.TCalda.Count > 5 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 7, PompaC.PUtile(iz, 5).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
@@ -402,7 +402,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 6 Then
+                            If PompaC.TCalda.Count > 6 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 8, PompaC.PUtile(iz, 6).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
@@ -410,7 +410,7 @@ Partial Public Class Relazione
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 7 Then
+                            If PompaC.TCalda.Count > 7 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabella, rigaPotenza, 9, PompaC.PUtile(iz, 7).ToString("0.000"))
                                 Me.txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                             Else
