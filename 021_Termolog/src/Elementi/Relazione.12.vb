@@ -195,7 +195,7 @@ Partial Public Class Relazione
                                 ' each alignment line must stay right after the write of its cell.
                                 txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
-                                If gen.TFredda.Count > 0 Then
+                                If gen.TCalda.Count > 0 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 2, gen.CopGue(i1, 0).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -203,7 +203,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 1 Then
+                                If gen.TCalda.Count > 1 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 3, gen.CopGue(i1, 1).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -211,7 +211,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 2 Then
+                                If gen.TCalda.Count > 2 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 4, gen.CopGue(i1, 2).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -219,7 +219,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 3 Then
+                                If gen.TCalda.Count > 3 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 5, gen.CopGue(i1, 3).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -227,7 +227,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 4 Then
+                                If gen.TCalda.Count > 4 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 6, gen.CopGue(i1, 4).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -235,7 +235,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 5 Then
+                                If gen.TCalda.Count > 5 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 7, gen.CopGue(i1, 5).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -243,7 +243,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 6 Then
+                                If gen.TCalda.Count > 6 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 8, gen.CopGue(i1, 6).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -251,7 +251,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 7 Then
+                                If gen.TCalda.Count > 7 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 9, gen.CopGue(i1, 7).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 Else
@@ -290,7 +290,7 @@ Partial Public Class Relazione
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 1, gen.TFredda(i1).ToString("0.0"))
                                 txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
 
-                                If gen.TFredda.Count > 0 Then
+                                If gen.TCalda.Count > 0 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 2, gen.PUtile(i1, 0).ToString("0.000"))
                                     ' Power values are right-aligned, unlike the centred COP
                                     ' values, while "-" placeholders stay centred.
@@ -300,7 +300,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 1 Then
+                                If gen.TCalda.Count > 1 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 3, gen.PUtile(i1, 1).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
@@ -308,7 +308,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 2 Then
+                                If gen.TCalda.Count > 2 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 4, gen.PUtile(i1, 2).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
@@ -316,7 +316,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 3 Then
+                                If gen.TCalda.Count > 3 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 5, gen.PUtile(i1, 3).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
@@ -324,7 +324,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 4 Then
+                                If gen.TCalda.Count > 4 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 6, gen.PUtile(i1, 4).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
@@ -332,7 +332,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 5 Then
+                                If gen.TCalda.Count > 5 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 7, gen.PUtile(i1, 5).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
@@ -340,7 +340,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 6 Then
+                                If gen.TCalda.Count > 6 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 8, gen.PUtile(i1, 6).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
@@ -348,7 +348,7 @@ Partial Public Class Relazione
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Center
                                 End If
 
-                                If gen.TFredda.Count > 7 Then
+                                If gen.TCalda.Count > 7 Then
                                     GestoreTxtControl.ScriviCella_TabelleVariabili(txText, myTable, iRiga, 9, gen.PUtile(i1, 7).ToString("0.000"))
                                     txText.Selection.ParagraphFormat.Alignment = TXTextControl.HorizontalAlignment.Right
                                 Else
