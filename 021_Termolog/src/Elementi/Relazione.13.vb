@@ -226,7 +226,8 @@ Partial Public Class Relazione
                 ' then DB ID to the calculation result. An error on either lookup is skipped by
                 ' Resume Next.
                 Dim GEN_DB As TERMOLOG.Archivi.clGeneratore_DB = CT.generatori_DB.FindByGUID_XML(CT.generatori_XML(i).GUID_XML)
-                Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
+                Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = Nothing
+                GEN_Calcolo = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
 
                 ' In cooling plants only heat pumps, both compression and absorption, get a
                 ' section. Any other category writes nothing.
@@ -253,7 +254,8 @@ Partial Public Class Relazione
                 End If
 
                 Dim GEN_DB As TERMOLOG.Archivi.clGeneratore_DB = CT.generatori_DB.FindByGUID_XML(CT.generatori_XML(i).GUID_XML)
-                Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
+                Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = Nothing
+                GEN_Calcolo = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
 
                 Select Case CT.generatori_XML(i).categoria
                     Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE
@@ -299,7 +301,8 @@ Partial Public Class Relazione
             For i As Integer = 0 To CT.generatori_XML.Count - 1
 
                 Dim GEN_DB As TERMOLOG.Archivi.clGeneratore_DB = CT.generatori_DB.FindByGUID_XML(CT.generatori_XML(i).GUID_XML)
-                Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
+                Dim GEN_Calcolo As clGeneratore_Calcolo_2013 = Nothing
+                GEN_Calcolo = CT.generatori_CALCOLO.FindBy_ID_DB(GEN_DB.ID)
 
                 Select Case CT.generatori_XML(i).categoria
                     Case clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.COGENERAZIONE

@@ -34,7 +34,8 @@ Namespace Elementi
             For Each ct As cl_CentraleTermica In risultati.CentraliTermiche_W
                 For i As Integer = 0 To ct.generatori_XML.Count - 1
                     Dim g As clGeneratore_DB = ct.generatori_DB.FindByGUID_XML(ct.generatori_XML(i).GUID_XML)
-                    Dim gc As clGeneratore_Calcolo_2013 = ct.generatori_CALCOLO.FindBy_ID_DB(g.ID)
+                    Dim gc As clGeneratore_Calcolo_2013 = Nothing
+                    gc = ct.generatori_CALCOLO.FindBy_ID_DB(g.ID)
 
                     Select Case ct.generatori_XML(i).categoria
                         Case Archivi.clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_BIOMASSA
