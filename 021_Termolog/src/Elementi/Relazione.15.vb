@@ -623,8 +623,13 @@ Partial Public Class Relazione
             End Select
         End If
 
-        ' The yearly figure is the sum of the twelve monthly values. For QR this adds the twelve
-        ' monthly percentages as they stand: 25 in every month returns 300.
+        ' The yearly figure is the sum of the twelve monthly values. For QR the yearly figure is
+        ' the yearly renewable primary energy * 100 / the yearly total primary energy.
+        If qualeTabella = TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.QR Then
+            CalcolaNearby = CalcolaNearby(singoloServizio, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_rinnovabile) / CalcolaNearby(singoloServizio, TERMOLOG.clGriglia_EnergiaPrimaria.E_TABELLA.Ep_totale) * 100
+            If Not isNumero(CalcolaNearby) Then CalcolaNearby = 0
+            Exit Function
+        End If
         For i As Integer = 0 To 11
             CalcolaNearby += res(i)
         Next
