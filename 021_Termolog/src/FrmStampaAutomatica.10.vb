@@ -392,6 +392,7 @@ prossimo:
 
                     Dim MATERIALE_NON_CONDENSA As Boolean
                     MATERIALE_NON_CONDENSA = False
+                    Dim evapora(opa.Materiali.Count - 1) As Boolean
 
 
                     For i As Integer = 1 To 12
@@ -429,9 +430,9 @@ prossimo:
                                     condenMax = Math.Max(conden, condenMax)
 
                                 Else
-                                    ' The flag is set by any layer that stays dry in any month
-                                    ' scanned before the loop ends or stops.
+                                    ' The layer is dry in this month: its condensate evaporates.
                                     MATERIALE_NON_CONDENSA = True
+                                    evapora(j) = True
 
                                 End If
                             End If
@@ -439,6 +440,7 @@ prossimo:
                         Next
 
                     Next
+                    MATERIALE_NON_CONDENSA = Array.IndexOf(evapora, False) < 0
 
                     ' Every amount was acceptable but some condensate formed, so the structure is
                     ' listed with its largest monthly amount.
@@ -484,8 +486,8 @@ usci:
 
                         Else
 
-                            ' This row is marked verified only when the scan found at least one
-                            ' layer and month with zero condensate.
+                            ' This row is marked verified only when every layer had a month with
+                            ' zero condensate.
                             If MATERIALE_NON_CONDENSA Then
                                 valoreRiga_condensaInterstiziale2.Verificato = True
 
@@ -498,8 +500,8 @@ usci:
                         valoreRiga_condensaInterstiziale2.VerificaOK = True
 
                         If MATERIALE_NON_CONDENSA = False Then
-                            ' The marker is added when no layer was dry in any month, including
-                            ' the failing case.
+                            ' The marker is added when some layer was never dry (after an early
+                            ' stop, when no cell scanned was dry).
                             valoreRiga_condensaInterstiziale2.Descrizione = valoreRiga_condensaInterstiziale2.Descrizione & " (*)"
 
                         End If

@@ -36,6 +36,7 @@ Namespace Elementi
 
 
             struttureTemp = comStruttureTemp.ExecuteReader
+            Try
             If struttureTemp.IsClosed = False Then
 
                 Do While struttureTemp.Read
@@ -69,6 +70,7 @@ Namespace Elementi
                         Dim verOK As Boolean = True
                         Dim superatoMax As Boolean = False
                         Dim nonCondensa As Boolean = False
+                        Dim evapora(laStruttura.Materiali.Count - 1) As Boolean
 
                         For mese = 1 To 12
 
@@ -101,14 +103,16 @@ Namespace Elementi
                                 If Not ValoreCondensa = 0 Then
                                     ValoreMax = Math.Max(ValoreCondensa, ValoreMax)
                                 Else
-                                    ' This is set if any single month/material cell has zero
-                                    ' condensation, not only if the whole structure is dry.
+                                    ' This material dries out in this month. After the scan
+                                    ' nonCondensa is True only if every material does so.
                                     nonCondensa = True
+                                    evapora(mat) = True
                                 End If
 
                             Next
 
                         Next
+                        nonCondensa = Array.IndexOf(evapora, False) < 0
 
                         ' Once this point is reached, every cell passed, and verOK stays True only
                         ' if no cell had positive condensation. For example, 3 materials give 36
@@ -150,8 +154,8 @@ finito:
                             RV_VER_COND_int.Limite = limiteCondensa
                             RV_VER_COND_int.Um = "Kg/m" & ChrW(178)
                             ' The outcome depends on the cells. An exceeded limit fails.
-                            ' Accumulation within limits passes only if at least one cell had zero
-                            ' condensation. If every cell condensed, the row fails and gets "
+                            ' Accumulation within limits passes only if every material had a month
+                            ' with zero condensation. Otherwise the row fails and gets "
                             ' (*)".
                             If superatoMax Then
                                 RV_VER_COND_int.Verificato = False
@@ -178,7 +182,10 @@ finito:
 
                 Loop
             End If
-            struttureTemp.Close()
+            Finally
+                struttureTemp.Close()
+                comStruttureTemp.Dispose()
+            End Try
 
             Return ris
         End Function
@@ -199,6 +206,7 @@ finito:
             comStruttureTemp.CommandText = "SELECT * FROM Struttura WHERE tipo<>'Elemento trasparente'"
 
             struttureTemp = comStruttureTemp.ExecuteReader
+            Try
             If struttureTemp.IsClosed = False Then
 
                 Do While struttureTemp.Read
@@ -238,7 +246,10 @@ finito:
 
                 Loop
             End If
-            struttureTemp.Close()
+            Finally
+                struttureTemp.Close()
+                comStruttureTemp.Dispose()
+            End Try
 
             Return ris
         End Function
