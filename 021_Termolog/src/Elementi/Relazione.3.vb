@@ -266,7 +266,7 @@ Partial Public Class Relazione
                                             ' headings.
                                             codObj = ZR.Descrizione & " - " & Edificio.SistemiImpiantistici_W.Find(Ramificazione.GUID_SI).Nome & " [Utenza]"
 
-                                            SostituisciCampi_DistribuzioneDettagliata_TubiAcqua_2014_Legge90(codObj, Collezione_ACQUA_Secondario, True) ' W
+                                            SostituisciCampi_DistribuzioneDettagliata_TubiAcqua_2014_Legge90(codObj, Collezione_ACQUA_Secondario_Final, True) ' W
 
                                             Collezione_ACQUA_Secondario_Final = Nothing
                                         End If
