@@ -18,9 +18,9 @@ Namespace Elementi
         Private Sub PreparaStrutturePerVerifica(ByRef verifiche_STRUTTURE As ElencoStrutturePerVerifica,
                                                 GUID_Certificazione As String)
 
-            ' Any failing step is skipped and execution continues, so the caller gets no error if
-            ' construction or preparation fails.
-            On Error Resume Next
+            ' Any failing step raises its error to the caller, so construction or preparation
+            ' failures are not hidden.
+            On Error GoTo 0
 
             Dim eCertificazione As ElencoStrutturePerVerifica.E_CERTIFICAZIONE
 
@@ -82,7 +82,9 @@ Namespace Elementi
                                                                    abbinamentoCalcolo,
                                                                    False
                                                                   )
-            dati_CALCOLO_output.CaricaDaXML()
+            ' CaricaDaXML returns False when the results could not be read: the plant is then
+            ' not described at all rather than stated absent.
+            Dim risultatiLetti As Boolean = dati_CALCOLO_output.CaricaDaXML()
 
 
             '******************************************************************
@@ -100,7 +102,9 @@ Namespace Elementi
 
 
                             Case "ImpiantoFotovoltaico".ToUpper
-                                If dati_CALCOLO_output.boolUsoSolareFotovoltaico Then
+                                If Not risultatiLetti Then
+                                    tf.Text = ""
+                                ElseIf dati_CALCOLO_output.boolUsoSolareFotovoltaico Then
                                     tf.Text = "E' prevista l’installazione di un impianto fotovoltaico per la produzione di energia elettrica." & vbCr &
                                               "Per maggiori dettagli relativi all’impianto solare fotovoltaico consultare la relazione in allegato."
                                 Else
