@@ -266,7 +266,7 @@ Partial Public Class Relazione
                         Dim DescrizioneImpiantoEnergiaRinnovabile_righe As New List(Of String)
                         Dim riga As Integer
                         Dim testoLime() As String
-                        For Passaggi As Integer = 1 To 3
+                        For Passaggi As Integer = 1 To 2
                             Select Case Passaggi
                                 Case 1
                                     For Each CenTer As Archivi.cl_CentraleTermica In CalcoliOUTPUT.CentraliTermiche_H
@@ -315,10 +315,10 @@ Partial Public Class Relazione
                                             End If
                                         Next
                                     Next
-                                ' The third pass walks the heating plants again and adds every
+                                ' The third pass would walk the heating plants again and add every
                                 ' heat pump a second time with only its hot-water share (outW),
-                                ' without checking Serve_W. Each such generator therefore appears
-                                ' twice in the table.
+                                ' without checking Serve_W. The loop stops at pass 2, so it does
+                                ' not run.
                                 Case 3
                                     For Each CenTer As Archivi.cl_CentraleTermica In CalcoliOUTPUT.CentraliTermiche_H
                                         For Generatore As Integer = 0 To CenTer.generatori_XML.Count - 1
@@ -337,12 +337,12 @@ Partial Public Class Relazione
                                         Next
                                     Next
                             End Select
-                            ' This assignment runs after every pass and replaces whatever the loop
-                            ' set, so the flag ends up following only the last heat pump reached.
+                            ' This assignment runs after every pass and keeps any True the loop
+                            ' set, so the flag is True if any heat pump reached has renewable energy.
                             ' When a pass finds no heat pump, Qos_POMPE_FER_annuo still holds its
                             ' previous value. With no heat pumps at all it stays 0 and the flag is
                             ' False.
-                            VERIFICATO_Legge90_PHVpotenzaMinima = Qos_POMPE_FER_annuo > 0
+                            VERIFICATO_Legge90_PHVpotenzaMinima = VERIFICATO_Legge90_PHVpotenzaMinima OrElse Qos_POMPE_FER_annuo > 0
                         Next
                         ' Moving the input position to the field makes Tables.GetItem() return the
                         ' table around it, so the VER_PDC_REN field must sit inside that table in

@@ -397,10 +397,10 @@ Namespace Elementi
                         f.Text = ""
                         Dim a_riga As New List(Of String)
                         Dim n_generatori_pdc As Integer
-                        ' Pass 1 reads heating plants, pass 2 reads DHW plants, and pass 3 reads
-                        ' the heating plants again using only their DHW output. A generator found
-                        ' in more than one pass gets one row and one count for each pass.
-                        For ValoreWfunz As Integer = 1 To 3
+                        ' Pass 1 reads heating plants and pass 2 reads DHW plants. The loop stops
+                        ' at pass 2, so Case 3 (the heating plants again with only their DHW
+                        ' output) does not run and no heat pump is listed twice.
+                        For ValoreWfunz As Integer = 1 To 2
 
                             Dim QOV_solare_Stagionale As Double
 
