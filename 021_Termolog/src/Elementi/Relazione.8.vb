@@ -118,7 +118,7 @@ Partial Public Class Relazione
         Next
 
         'calcolo potenze
-        Dim Potenze(4) As Double
+        Dim Potenze(5) As Double
         ' Unità is reused by every energy table, either as the loop variable or as the unit found
         ' by GUID.
         Dim Unità As UnitàImmobiliare
@@ -236,15 +236,14 @@ Partial Public Class Relazione
                         ' row.
                         Dim col As Integer = 2
                         If ListaTestiCorretti.Length > 0 Then
+                            field.Text = ""
                             txText.InputPosition = New InputPosition(field.Start)
                             Dim table2 As Table
 
                             table2 = txText.Tables.GetItem()
 
-                            While ListaTestiCorretti.Length > row
-                                table2.Rows.Add(TableAddPosition.After, row)
-                                row = row + 1
-                            End While
+                            row = Array.FindAll(ListaTestiCorretti, Function(s) s <> "-").Length
+                            If row > 1 Then table2.Rows.Add(TableAddPosition.After, row - 1)
 
                             For i = 0 To ListaTestiCorretti.Length - 1 Step +1
                                 If ListaTestiCorretti(i) <> "-" Then
@@ -752,10 +751,9 @@ Partial Public Class Relazione
                     Else
                         field.Text = " "
                     End If
-                ' This uses the same condition as IMPSERVHW, so both marks follow the DHW plant
-                ' flag.
+                ' This is marked only when the building has a DHW plant and no heating plant.
                 Case "IMPSERVSOLOW".ToUpper 'solo ACS
-                    If Not progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 Then
+                    If Not progettoCorrente.EdificioNonDotatoDiImpianto_ACS_2013 And progettoCorrente.EdificioNonDotatoDiImpianto_RISC_2013 Then
                         field.Text = "X"
                     Else
                         field.Text = " "
@@ -801,7 +799,7 @@ Partial Public Class Relazione
                     If Not progettoCorrente.IsEmiliaRomagna AndAlso Not progettoCorrente.IsAosta Then Continue While
 
                     Dim col As Integer = 4
-                    Dim potenze_unificate(9) As Double
+                    Dim potenze_unificate(11) As Double
                     Dim row As Integer = 1
 
 
@@ -812,7 +810,7 @@ Partial Public Class Relazione
                     Do
                         ' Potenze is shared by all the energy tables and accumulated with +=, so
                         ' it is reset at the start of each pass and of each table.
-                        Array.Clear(Potenze, 0, 5)
+                        Array.Clear(Potenze, 0, Potenze.Length)
 
 
                         If Edificio.CENTRALIZZATO_Riscaldamento Then
@@ -863,12 +861,12 @@ Partial Public Class Relazione
                             potenze_unificate(4) = Potenze(4)
                             potenze_unificate(5) = Potenze(5)
                         Else
-                            potenze_unificate(5) = Potenze(0)
-                            potenze_unificate(6) = Potenze(1)
-                            potenze_unificate(7) = Potenze(2)
-                            potenze_unificate(8) = Potenze(3)
-                            potenze_unificate(9) = Potenze(4)
-                            potenze_unificate(10) = Potenze(5)
+                            potenze_unificate(6) = Potenze(0)
+                            potenze_unificate(7) = Potenze(1)
+                            potenze_unificate(8) = Potenze(2)
+                            potenze_unificate(9) = Potenze(3)
+                            potenze_unificate(10) = Potenze(4)
+                            potenze_unificate(11) = Potenze(5)
                         End If
 
                         ' col starts at 4 because the H and W rows of both sources are always
@@ -918,14 +916,14 @@ Partial Public Class Relazione
                     Do
 
                         ' The same rule applies to solar thermal, which is read from index iSolare
-                        ' + 5 of potenze_unificate.
-                        If potenze_unificate(iSolare + 5) = 0.0 And (iSolare <> 0 And iSolare <> 1) Then
+                        ' + 6 of potenze_unificate.
+                        If potenze_unificate(iSolare + 6) = 0.0 And (iSolare <> 0 And iSolare <> 1) Then
                         Else
                             ScriviCella_TabelleVariabili(txText, table2, i, 1, "Energia termica da solare termico")
                             txText.Selection.ParagraphFormat.Alignment = 1
                             ScriviCella_TabelleVariabili(txText, table2, i, 2, Choose(iSolare + 1, "H", "W", "C", "L", "V", "T"))
                             txText.Selection.ParagraphFormat.Alignment = 3
-                            ScriviCella_TabelleVariabili(txText, table2, i, 3, potenze_unificate(iSolare + 5).ToString("N2"))
+                            ScriviCella_TabelleVariabili(txText, table2, i, 3, potenze_unificate(iSolare + 6).ToString("N2"))
                             txText.Selection.ParagraphFormat.Alignment = 2
                             i = i + 1
                         End If
@@ -1005,7 +1003,7 @@ Partial Public Class Relazione
                                     Servizio = clDati.E_SINGOLO_SERVIZIO.V
                                     Vettore = "V"
                                 Case 5
-                                    Servizio = clDati.E_SINGOLO_SERVIZIO.V
+                                    Servizio = clDati.E_SINGOLO_SERVIZIO.T
                                     Vettore = "T"
                             End Select
 
@@ -1059,7 +1057,7 @@ Partial Public Class Relazione
 
                     If Not progettoCorrente.IsEmiliaRomagna AndAlso Not progettoCorrente.IsAosta Then Continue While
 
-                    Array.Clear(Potenze, 0, 5)
+                    Array.Clear(Potenze, 0, Potenze.Length)
 
                     ' With centralised heating the photovoltaic surplus of every unit is summed.
                     ' Otherwise only the unit matching GUID_Certificazione is read.
@@ -1122,7 +1120,7 @@ Partial Public Class Relazione
 
                     If Not progettoCorrente.IsEmiliaRomagna AndAlso Not progettoCorrente.IsAosta Then Continue While
 
-                    Array.Clear(Potenze, 0, 5)
+                    Array.Clear(Potenze, 0, Potenze.Length)
 
                     ' With centralised heating the values come from the centralised calculation
                     ' units rather than from a sum over the units. Otherwise only the unit
@@ -1178,7 +1176,7 @@ Partial Public Class Relazione
 
                     If Not progettoCorrente.IsEmiliaRomagna AndAlso Not progettoCorrente.IsAosta Then Continue While
 
-                    Array.Clear(Potenze, 0, 5)
+                    Array.Clear(Potenze, 0, Potenze.Length)
 
                     ' This is the same source choice and layout as the renewable table, with
                     ' non-renewable values.
@@ -1230,7 +1228,7 @@ Partial Public Class Relazione
 
                     If Not progettoCorrente.IsEmiliaRomagna AndAlso Not progettoCorrente.IsAosta Then Continue While
 
-                    Array.Clear(Potenze, 0, 5)
+                    Array.Clear(Potenze, 0, Potenze.Length)
 
                     ' This is the same source choice and layout as the renewable table, with total
                     ' primary energy.
