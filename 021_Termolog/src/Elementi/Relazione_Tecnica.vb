@@ -509,7 +509,7 @@ Namespace Elementi
                             End Select
 
 
-                            boolPdcRinnovabile = (QOV_solare_Stagionale > 0)
+                            boolPdcRinnovabile = boolPdcRinnovabile OrElse (QOV_solare_Stagionale > 0)
 
                         Next
 
@@ -594,6 +594,7 @@ Namespace Elementi
 
             Call GestoreTxtControl.SalvaFile(txOBJ, _NomeFileFinaleDLGS28)
 
+            txOBJ.Dispose()
             txOBJ = Nothing
 
         End Sub
