@@ -611,7 +611,7 @@ Public Class Rinnovabili
                     ' table where this field sits.
                     txText.InputPosition = New TXTextControl.InputPosition(singleField.Start)
                     Dim tableAppliedDefaultStyle As TXTextControl.Table = txText.Tables.GetItem()
-                    Dim rows As Integer = DictCombustibili.Count * 5
+                    Dim rows As Integer = DictCombustibili.Count * 6
                     ' When every carrier was dropped, no rows are added.
                     If rows > 0 Then
                         tableAppliedDefaultStyle.Rows.Add(TXTextControl.TableAddPosition.After, rows - 1)
