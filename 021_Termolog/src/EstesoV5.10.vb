@@ -202,7 +202,7 @@ Partial Public Class EstesoV5
 
     Private Function GetDescrizione100(descrizione As String) As String
         On Error Resume Next
-        ' The limit is 70 in Piemonte and 100 elsewhere, so the longest text returned is 69 or 99
+        ' The limit is 70 in Piemonte and 100 elsewhere, so the longest text returned is 70 or 100
         ' characters.
         Return GetCampoTroncato(descrizione, If(isPiemonte, 70, 100))
     End Function
@@ -212,12 +212,12 @@ Partial Public Class EstesoV5
         ' A null field becomes an empty string, so callers never receive Nothing.
         If campo Is Nothing Then Return String.Empty
         campo = TERMOLOG.Strumenti.ControlliStringhe.controlloStringaDaStampare(campo)
-        If campo.Length < limite Then
+        If campo.Length <= limite Then
             Return campo
         Else
-            ' The result is always shorter than limite. A text of limite characters or more is cut
-            ' to limite - 1, so with limite 38 a 40-character id comes back with 37 characters.
-            Return campo.Substring(0, limite - 1)
+            ' The result is never longer than limite. A text longer than limite is cut to limite
+            ' characters, so with limite 38 a 40-character id comes back with 38 characters.
+            Return campo.Substring(0, limite)
         End If
     End Function
 
@@ -250,7 +250,7 @@ Partial Public Class EstesoV5
                     ' A reversed pair, where the end number is lower than the start, is skipped,
                     ' so it adds nothing to altriSubalterni.
                     If Val(subs.ASub(i)) < Val(subs.DaSub(i)) Then Continue For
-                    ReDim Preserve catasto.altriSubalterni(Math.Round(i2 + subs.ASub(i) - subs.DaSub(i) + 1))
+                    ReDim Preserve catasto.altriSubalterni(Math.Round(i2 + subs.ASub(i) - subs.DaSub(i)))
                     For n As Integer = subs.DaSub(i) To subs.ASub(i)
                         catasto.altriSubalterni(i2) = n
                         i2 += 1
@@ -258,7 +258,7 @@ Partial Public Class EstesoV5
                 Next
             End If
             If subs.AltriSub.Count > 0 Then
-                ReDim Preserve catasto.altriSubalterni(i2 + subs.AltriSub.Count)
+                ReDim Preserve catasto.altriSubalterni(i2 + subs.AltriSub.Count - 1)
                 For i = 0 To subs.AltriSub.Count - 1
                     catasto.altriSubalterni(i2) = subs.AltriSub(i)
                     i2 += 1
