@@ -115,7 +115,7 @@ Partial Public Class EstesoV5
             impianti(i).solareTermico.risultati.valoriAnnuali.energiaProdottaSpecified += True
             impianti(i).solareTermico.risultati.valoriAnnuali.energiaProdotta += impianti(i).solareTermico.risultati.valoriMensili(j).energiaProdotta
 
-            impianti(i).solareTermico.risultati.valoriAnnuali.energiaUtileWSpecified += True
+            impianti(i).solareTermico.risultati.valoriAnnuali.energiaUtileHSpecified += True
             impianti(i).solareTermico.risultati.valoriAnnuali.energiaUtileH += impianti(i).solareTermico.risultati.valoriMensili(j).energiaUtileH
 
             impianti(i).solareTermico.risultati.valoriAnnuali.energiaUtileWSpecified += True
