@@ -150,8 +150,8 @@ Partial Public Class EstesoV5
             ReDim H.fabbisogno.valoriMensili(11)
             'Ausiliario elettrico
             If Not assente Then
-                ' Each service block creates a new auxiliaries object. With several services, only
-                ' the values of the last block run remain in the output.
+                ' Heating creates the auxiliaries object; hot water and cooling add their monthly
+                ' values to it and recompute the annual totals from the months.
                 daticalcolo.impianti(i).ausiliariElettrici = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettrici
                 daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciValoriAnnuali
                 ReDim daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(11)
@@ -274,12 +274,14 @@ Partial Public Class EstesoV5
 
             'Ausiliario elettrico
             If Not assente Then
-                daticalcolo.impianti(i).ausiliariElettrici = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettrici
+                If daticalcolo.impianti(i).ausiliariElettrici Is Nothing Then
+                    daticalcolo.impianti(i).ausiliariElettrici = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettrici
+                    ReDim daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(11)
+                    For j = 0 To 11
+                        daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j) = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciMese
+                    Next
+                End If
                 daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciValoriAnnuali
-                ReDim daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(11)
-                For j = 0 To 11
-                    daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j) = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciMese
-                Next
             End If
 
             For clTER = 0 To risultati.CentraliTermiche_W.Count - 1
@@ -308,13 +310,12 @@ Partial Public Class EstesoV5
                         ' listaSI_W, not only the one this plant serves.
                         If listaSI_W.Contains(sistImp.GUID) Then daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).distribuzione += GetCampoRound(sistImp.outDIS.Qaux_W_d_ricircolo(j) / 3.6, 2)
                     Next
-                    ' Hot water carries no air handling unit share: both the monthly and annual
-                    ' uta values are forced to zero. Emission stays at the zero of the new object.
-                    daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).uta = 0
+                    ' Hot water carries no air handling unit share: the uta values keep only what
+                    ' was already added. Emission keeps the values already present.
                     daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali.generazione += daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).generazione
                     daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali.distribuzione += daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).distribuzione
                     daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali.emissione += daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).emissione
-                    daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali.uta = 0
+                    daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali.uta += daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j).uta
                 Next
             End If
 
@@ -362,16 +363,16 @@ Partial Public Class EstesoV5
                     ReDim Preserve daticalcolo.impianti(i).distribuzione(n)
                     daticalcolo.impianti(i).distribuzione(n) = New APEV5.documentoDatiCalcoloImpiantoCircuito
                 End If
-                daticalcolo.impianti(i).distribuzione(0) = New APEV5.documentoDatiCalcoloImpiantoCircuito
+                Dim nC = daticalcolo.impianti(i).distribuzione.Length - 1
                 Select Case ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).Tipologia
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Aeraulico
                         'ESTRAZIONE IMPIANTO AERAULICO
 
-                        DistribuzioneAria(ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneAeraulica, i, daticalcolo.impianti(i).distribuzione(0), True)
+                        DistribuzioneAria(ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneAeraulica, i, daticalcolo.impianti(i).distribuzione(nC), True)
 
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Idronico
                         'ESTRAZIONE IMPIANTO IDRONICO
-                        DistribuzioneAcqua(cen.GUID_SI_C, ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneIdronica, i, daticalcolo.impianti(i).distribuzione(0), True)
+                        DistribuzioneAcqua(cen.GUID_SI_C, ed.SistemiImpiantistici_C.Find(cen.GUID_SI_C).DistribuzioneIdronica, i, daticalcolo.impianti(i).distribuzione(nC), True)
                     Case cl_SistemaImpiantistico.E_TIPOLOGIA_Sistema_Impiantistico.Diretto
                         'estrazione sistema impiantistico di test
                         Dim test As New APEV5.typeCircuitoAeraulico
@@ -386,8 +387,8 @@ Partial Public Class EstesoV5
                         For k = 0 To 11
                             test.risultati.valoriMensili(k) = New APEV5.typeRisultatiSottosistema
                         Next
-                        daticalcolo.impianti(i).distribuzione(0).Item = New APEV5.typeCircuitoAeraulico
-                        daticalcolo.impianti(i).distribuzione(0).Item = test
+                        daticalcolo.impianti(i).distribuzione(nC).Item = New APEV5.typeCircuitoAeraulico
+                        daticalcolo.impianti(i).distribuzione(nC).Item = test
                 End Select
 
             End If
@@ -397,12 +398,14 @@ Partial Public Class EstesoV5
             ReDim C.fabbisogno.valoriMensili(11)
             'Ausiliario elettrico
             If Not assente Then
-                daticalcolo.impianti(i).ausiliariElettrici = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettrici
+                If daticalcolo.impianti(i).ausiliariElettrici Is Nothing Then
+                    daticalcolo.impianti(i).ausiliariElettrici = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettrici
+                    ReDim daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(11)
+                    For j = 0 To 11
+                        daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j) = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciMese
+                    Next
+                End If
                 daticalcolo.impianti(i).ausiliariElettrici.valoriAnnuali = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciValoriAnnuali
-                ReDim daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(11)
-                For j = 0 To 11
-                    daticalcolo.impianti(i).ausiliariElettrici.valoriMensili(j) = New APEV5.documentoDatiCalcoloImpiantoAusiliariElettriciMese
-                Next
             End If
 
             For clTER = 0 To risultati.CentraliTermiche_C.Count - 1
@@ -492,9 +495,7 @@ Partial Public Class EstesoV5
                 Next
                 If ventMeccOK = False Then Exit For
             Next
-            ' The zone loop stops at the first match, so zones after it get no entry and their
-            ' slots in listaZone stay Nothing.
-            If ventMeccOK = False Then Exit For
+            ' The zone loop continues after a match, so every zone gets its entry in listaZone.
             j3 = j3 + 1
         Next
         'calcolo Phv
