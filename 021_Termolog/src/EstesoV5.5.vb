@@ -21,7 +21,7 @@ Partial Public Class EstesoV5
         ' Only units returned for the "STATODIFATTO" state are exported.
         collezUTA = ed.Get_UTA_Attive("STATODIFATTO")
 
-        ReDim impianti(i).UTA(collezUTA.Count)
+        ReDim impianti(i).UTA(collezUTA.Count - 1)
 
         For contaUTA = 0 To collezUTA.Count - 1
             impianti(i).UTA(contaUTA) = New APEV5.typeUTA
@@ -326,7 +326,7 @@ Partial Public Class EstesoV5
                 SI_H_tubazioni = Me.DettagliImpianto.SistemiImpiantistici_H.Find(guid_si)
             End If
 
-            ReDim distr.listaTubazioni(distrib.Tubazioni.Count)
+            ReDim distr.listaTubazioni(distrib.Tubazioni.Count - 1)
             Dim U_medio As Double
 
             For index As Integer = 0 To distrib.Tubazioni.Count - 1
@@ -342,9 +342,9 @@ Partial Public Class EstesoV5
                         Ta_Tub(mese) = SI_H_tubazioni.DistribuzioneIdronica.Tubazioni(index).OUT.Ta(mese)
                     End If
                     If raffrescamento = True Then
-                        U_medio += SI_C_tubazioni.DistribuzioneIdronica.Tubazioni(index).OUT.U(0)
+                        U_medio += SI_C_tubazioni.DistribuzioneIdronica.Tubazioni(index).OUT.U(mese)
                     Else
-                        U_medio += SI_H_tubazioni.DistribuzioneIdronica.Tubazioni(index).OUT.U(0)
+                        U_medio += SI_H_tubazioni.DistribuzioneIdronica.Tubazioni(index).OUT.U(mese)
                     End If
                 Next
 
@@ -368,8 +368,9 @@ Partial Public Class EstesoV5
                 distr.listaTubazioni(index).tipo = 2
                 If distrib.Tubazioni(index).GUID_Ramificazione_2013 <> "" Then      'Radianti > Non Isolate
                     distr.listaTubazioni(index).tipo = 1
+                ElseIf distr.listaTubazioni(index).presenzaIsolamento = True Then
+                    distr.listaTubazioni(index).tipo = 0                                      'Isolate
                 End If
-                distr.listaTubazioni(index).tipo = 0                                      'Isolate
 
                 distr.listaTubazioni(index).trasmittanza = GetCampoRound(U_medio, 4)
                 ReDim distr.listaTubazioni(index).temperatureUbicazione(11)

@@ -17,7 +17,7 @@ Partial Public Class SACECertificato2016
         ' argument. Only the units returned for "STATODIFATTO" are listed.
         listaUTA = ed.Get_UTA_Attive("STATODIFATTO")
 
-        ReDim impianti(i).UTA(listaUTA.Count)
+        ReDim impianti(i).UTA(listaUTA.Count - 1)
 
         For j = 0 To listaUTA.Count - 1
             impianti(i).UTA(j) = New typeUTA
@@ -308,7 +308,7 @@ Partial Public Class SACECertificato2016
                 SI_H = DettagliImpianto.SistemiImpiantistici_H.Find(guid_si)
             End If
 
-            ReDim ret.listaTubazioni(distrib.Tubazioni.Count)
+            ReDim ret.listaTubazioni(distrib.Tubazioni.Count - 1)
             Dim mediaU As Double
 
             For i = 0 To distrib.Tubazioni.Count - 1
@@ -384,7 +384,7 @@ Partial Public Class SACECertificato2016
         ret.rendimento = CDec(distrib.EtaVn.ToString("N2"))
 
 
-        ReDim ret.listaCanali(distrib.Tubazioni.Count)
+        ReDim ret.listaCanali(distrib.Tubazioni.Count - 1)
 
         For i = 0 To distrib.Tubazioni.Count - 1
 
@@ -436,7 +436,7 @@ Partial Public Class SACECertificato2016
         'TUBAZIONE
         '-----------------------------------------------
         If sist.Distribuzione.boolTabellareIdronico = False Then
-            ReDim ret.listaTubazioni(sist.Distribuzione.Tubazioni.Count)
+            ReDim ret.listaTubazioni(sist.Distribuzione.Tubazioni.Count - 1)
             For i = 0 To sist.Distribuzione.Tubazioni.Count - 1
                 ret.listaTubazioni(i) = New typeCircuitoACSTubazione
                 ret.listaTubazioni(i).lunghezza = CDec(sist.Distribuzione.Tubazioni(i).Lunghezza)
