@@ -34,7 +34,7 @@ Partial Public Class EstesoV5
 
 		'calcolo le temperature in centrale
 
-		ReDim NewDistribuzione.listaCanali(distrib.Tubazioni.Count)
+		ReDim NewDistribuzione.listaCanali(distrib.Tubazioni.Count - 1)
 
 		If distrib.Tubazioni.Count > 0 Then
 			For j = 0 To distrib.Tubazioni.Count - 1
@@ -95,12 +95,14 @@ Partial Public Class EstesoV5
 				NewDistribuzione.risultati.valoriMensili(i1).efficienza = GetCampoRound(NewDistribuzione.risultati.valoriMensili(i1).fabbisogno / (NewDistribuzione.risultati.valoriMensili(i1).fabbisogno + NewDistribuzione.risultati.valoriMensili(i1).perdite), 2)
 			End If
 			NewDistribuzione.risultati.valoriAnnuali.fabbisogno += NewDistribuzione.risultati.valoriMensili(i1).fabbisogno
-			NewDistribuzione.risultati.valoriAnnuali.efficienza += NewDistribuzione.risultati.valoriMensili(i1).efficienza
 			NewDistribuzione.risultati.valoriAnnuali.energiaElettrica += NewDistribuzione.risultati.valoriMensili(i1).energiaElettrica
 			NewDistribuzione.risultati.valoriAnnuali.energiaInIngresso += NewDistribuzione.risultati.valoriMensili(i1).energiaInIngresso
 			NewDistribuzione.risultati.valoriAnnuali.perdite += NewDistribuzione.risultati.valoriMensili(i1).perdite
 
 		Next
+		If (NewDistribuzione.risultati.valoriAnnuali.fabbisogno + NewDistribuzione.risultati.valoriAnnuali.perdite) > 0 Then
+			NewDistribuzione.risultati.valoriAnnuali.efficienza = GetCampoRound(NewDistribuzione.risultati.valoriAnnuali.fabbisogno / (NewDistribuzione.risultati.valoriAnnuali.fabbisogno + NewDistribuzione.risultati.valoriAnnuali.perdite), 2)
+		End If
 		distribuzione.Item = New APEV5.typeCircuitoAeraulico()
 		distribuzione.Item = NewDistribuzione
 	End Sub
@@ -128,7 +130,7 @@ Partial Public Class EstesoV5
 		End If
 		'calcolo le temperature in centrale
 		If Not sist.Distribuzione.boolTabellareIdronico Then
-			ReDim NewDistribuzione.listaTubazioni(sist.Distribuzione.Tubazioni.Count)
+			ReDim NewDistribuzione.listaTubazioni(sist.Distribuzione.Tubazioni.Count - 1)
 
 			If sist.Distribuzione.Tubazioni.Count > 0 Then
 				For j = 0 To sist.Distribuzione.Tubazioni.Count - 1
@@ -156,6 +158,7 @@ Partial Public Class EstesoV5
 			Else
 				' With no pipes, one zero-length uninsulated pipe is written so the list is not
 				' empty.
+				ReDim NewDistribuzione.listaTubazioni(0)
 				NewDistribuzione.listaTubazioni(0) = New APEV5.typeCircuitoACSTubazione
 				ReDim NewDistribuzione.listaTubazioni(0).temperatureUbicazione(11)
 				NewDistribuzione.listaTubazioni(0).lunghezza = 0
@@ -179,7 +182,9 @@ Partial Public Class EstesoV5
 		For Each sistW As cl_SistemaImpiantistico_W In DettagliImpianto.SistemiImpiantistici_W
 			If listaSI_W.Contains(sistW.GUID) Then
 				For i1 = 0 To 11
-					NewDistribuzione.risultati.valoriMensili(i1) = New APEV5.typeRisultatiSottosistema()
+					If NewDistribuzione.risultati.valoriMensili(i1) Is Nothing Then
+						NewDistribuzione.risultati.valoriMensili(i1) = New APEV5.typeRisultatiSottosistema()
+					End If
 
 					With NewDistribuzione.risultati.valoriMensili(i1)
 						'energia in input
@@ -207,19 +212,24 @@ Partial Public Class EstesoV5
 						' 0.83.
 						NewDistribuzione.risultati.valoriMensili(i1).efficienza = GetCampoRound(NewDistribuzione.risultati.valoriMensili(i1).fabbisogno / (NewDistribuzione.risultati.valoriMensili(i1).fabbisogno + NewDistribuzione.risultati.valoriMensili(i1).perdite), 2)
 					End If
-					With NewDistribuzione.risultati.valoriAnnuali
-						.efficienza += NewDistribuzione.risultati.valoriMensili(i1).efficienza
-						.energiaElettrica += NewDistribuzione.risultati.valoriMensili(i1).energiaElettrica
-						.energiaInIngresso += NewDistribuzione.risultati.valoriMensili(i1).energiaInIngresso
-						.fabbisogno += NewDistribuzione.risultati.valoriMensili(i1).fabbisogno
-						.perdite += NewDistribuzione.risultati.valoriMensili(i1).perdite
-					End With
 
 				Next
 
 			End If
 
 		Next
+
+		For i1 = 0 To 11
+			With NewDistribuzione.risultati.valoriAnnuali
+				.energiaElettrica += NewDistribuzione.risultati.valoriMensili(i1).energiaElettrica
+				.energiaInIngresso += NewDistribuzione.risultati.valoriMensili(i1).energiaInIngresso
+				.fabbisogno += NewDistribuzione.risultati.valoriMensili(i1).fabbisogno
+				.perdite += NewDistribuzione.risultati.valoriMensili(i1).perdite
+			End With
+		Next
+		If (NewDistribuzione.risultati.valoriAnnuali.fabbisogno + NewDistribuzione.risultati.valoriAnnuali.perdite) > 0 Then
+			NewDistribuzione.risultati.valoriAnnuali.efficienza = GetCampoRound(NewDistribuzione.risultati.valoriAnnuali.fabbisogno / (NewDistribuzione.risultati.valoriAnnuali.fabbisogno + NewDistribuzione.risultati.valoriAnnuali.perdite), 2)
+		End If
 
 		NewDistribuzione.temperaturaMediaFluido = 48
 		distribuzione.Item = New APEV5.typeCircuitoACS()
