@@ -281,7 +281,7 @@ Partial Public Class EstesoV5
                     ' GUID_UI is a "|"-separated list of GUIDs. A device counts when it lists
                     ' either the certificate GUID or the unit GUID. The potenza check applies to
                     ' every device, linked or not.
-                    If sm.GUID_UI.Split("|").Contains(GUID) OrElse sm.GUID_UI.Split("|").Contains(ui.GUID) Then
+                    If sm.GUID_UI.Split("|").Contains(GUID) OrElse (ui IsNot Nothing AndAlso sm.GUID_UI.Split("|").Contains(ui.GUID)) Then
                         counter += 1
                     End If
                     sm = Nothing
@@ -296,7 +296,7 @@ Partial Public Class EstesoV5
                     If ascensore.Cd_input = 0 Then
                         sb.AppendLine(" • Ascensori: manca la corsa giornaliera")
                     End If
-                    If ascensore.GUID_UI.Split("|").Contains(GUID) OrElse ascensore.GUID_UI.Split("|").Contains(ui.GUID) Then
+                    If ascensore.GUID_UI.Split("|").Contains(GUID) OrElse (ui IsNot Nothing AndAlso ascensore.GUID_UI.Split("|").Contains(ui.GUID)) Then
                         counter += 1
                     End If
                     ascensore = Nothing
@@ -305,7 +305,7 @@ Partial Public Class EstesoV5
             If ClGlobal.edificio.Trasporto_MontaCarichi.Count > 0 Then
                 For i = 0 To ClGlobal.edificio.Trasporto_MontaCarichi.Count - 1
                     Dim montacarico = ClGlobal.edificio.Trasporto_MontaCarichi.Item(i)
-                    If montacarico.GUID_UI.Split("|").Contains(GUID) OrElse montacarico.GUID_UI.Split("|").Contains(ui.GUID) Then
+                    If montacarico.GUID_UI.Split("|").Contains(GUID) OrElse (ui IsNot Nothing AndAlso montacarico.GUID_UI.Split("|").Contains(ui.GUID)) Then
                         counter += 1
                     End If
                     montacarico = Nothing
@@ -314,7 +314,7 @@ Partial Public Class EstesoV5
             If ClGlobal.edificio.Trasporto_MontaScale.Count > 0 Then
                 For i = 0 To ClGlobal.edificio.Trasporto_MontaScale.Count - 1
                     Dim montascale = ClGlobal.edificio.Trasporto_MontaScale.Item(i)
-                    If montascale.GUID_UI.Split("|").Contains(GUID) OrElse montascale.GUID_UI.Split("|").Contains(ui.GUID) Then
+                    If montascale.GUID_UI.Split("|").Contains(GUID) OrElse (ui IsNot Nothing AndAlso montascale.GUID_UI.Split("|").Contains(ui.GUID)) Then
                         counter += 1
                     End If
                     montascale = Nothing
