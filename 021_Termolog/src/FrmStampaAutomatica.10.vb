@@ -366,8 +366,13 @@ prossimo:
                     verGlaser.LaStruttura = opa
                     verGlaser.Calcola()
 
-                    Dim CondensaInterstiziale As Object
+                    Dim CondensaInterstiziale As Object = Nothing
                     CondensaInterstiziale = verGlaser.TestCondensazione.CondensaAccumulata
+
+                    ' A structure that could not be loaded or calculated gets no row.
+                    If CondensaInterstiziale Is Nothing Then
+                        GoTo saltaStruttura
+                    End If
 
                     Dim conden As Single
                     Dim condenMax As Single
@@ -508,6 +513,7 @@ usci:
 
                         elenco_CONDENSA_INTER.Add(rs("Descrizione").Value, valoreRiga_condensaInterstiziale2)
                     End If
+saltaStruttura:
                     opa = Nothing
                     CC = Nothing
                     verGlaser = Nothing
