@@ -111,6 +111,7 @@ Partial Public Class FrmStampaAutomatica
 							' The third argument is True only when n equals 1.
 							GestoreTxtControl.AccodaFile(txText, x, n = 1)
 						End If
+						n = n - 1
 					End If
 				End If
 			Next
