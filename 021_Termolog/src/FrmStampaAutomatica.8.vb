@@ -288,7 +288,7 @@ Partial Public Class FrmStampaAutomatica
                             ' cell write.
                             txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
 
-                            If PompaC.TFredda.Count > 0 Then
+                            If PompaC.TCalda.Count > 0 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 2, PompaC.CopGue(i, 0).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -296,7 +296,7 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 1 Then
+                            If PompaC.TCalda.Count > 1 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 3, PompaC.CopGue(i, 1).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -304,7 +304,7 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 2 Then
+                            If PompaC.TCalda.Count > 2 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 4, PompaC.CopGue(i, 2).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -313,7 +313,7 @@ Partial Public Class FrmStampaAutomatica
                             End If
 
 
-                            If PompaC.TFredda.Count > 3 Then
+                            If PompaC.TCalda.Count > 3 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 5, PompaC.CopGue(i, 3).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -322,7 +322,7 @@ Partial Public Class FrmStampaAutomatica
                             End If
 
 
-                            If PompaC.TFredda.Count > 4 Then
+                            If PompaC.TCalda.Count > 4 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 6, PompaC.CopGue(i, 4).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -331,7 +331,7 @@ Partial Public Class FrmStampaAutomatica
                             End If
 
 
-                            If PompaC.TFredda.Count > 5 Then
+                            If PompaC.TCalda.Count > 5 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 7, PompaC.CopGue(i, 5).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -339,7 +339,7 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 6 Then
+                            If PompaC.TCalda.Count > 6 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 8, PompaC.CopGue(i, 6).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -347,7 +347,7 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count > 7 Then
+                            If PompaC.TCalda.Count > 7 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaCopGue, riga, 9, PompaC.CopGue(i, 7).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             Else
@@ -394,7 +394,7 @@ Partial Public Class FrmStampaAutomatica
                             GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 1, PompaC.TFredda(i).ToString("0.0"))
                             txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
 
-                            If PompaC.TFredda.Count >= 0 Then
+                            If PompaC.TCalda.Count > 0 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 2, PompaC.PUtile(i, 0).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
@@ -402,7 +402,7 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count >= 1 Then
+                            If PompaC.TCalda.Count > 1 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 3, PompaC.PUtile(i, 1).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
@@ -410,35 +410,35 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count >= 2 Then
+                            If PompaC.TCalda.Count > 2 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 4, PompaC.PUtile(i, 2).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 4, "-")
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
-                            If PompaC.TFredda.Count >= 3 Then
+                            If PompaC.TCalda.Count > 3 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 5, PompaC.PUtile(i, 3).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 5, "-")
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
-                            If PompaC.TFredda.Count >= 4 Then
+                            If PompaC.TCalda.Count > 4 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 6, PompaC.PUtile(i, 4).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 6, "-")
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
-                            If PompaC.TFredda.Count >= 5 Then
+                            If PompaC.TCalda.Count > 5 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 7, PompaC.PUtile(i, 5).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 7, "-")
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
-                            If PompaC.TFredda.Count >= 6 Then
+                            If PompaC.TCalda.Count > 6 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 8, PompaC.PUtile(i, 6).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
@@ -446,7 +446,7 @@ Partial Public Class FrmStampaAutomatica
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Center
                             End If
 
-                            If PompaC.TFredda.Count >= 7 Then
+                            If PompaC.TCalda.Count > 7 Then
                                 GestoreTxtControl.ScriviCella_TabelleVariabili(txText, tabellaPUtile, riga, 9, PompaC.PUtile(i, 7).ToString("0.000"))
                                 txText.Selection.ParagraphFormat.Alignment = HorizontalAlignment.Right
                             Else
