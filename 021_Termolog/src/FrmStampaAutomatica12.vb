@@ -618,9 +618,9 @@ Partial Public Class FrmStampaAutomatica
 
                         Next
                     Next
-                    ' District cooling summed over the units is labelled MJ, and its values are
+                    ' District cooling summed over the units is labelled kWh, and its values are
                     ' added as stored.
-                    um = clGriglia_Base.E_UM.MJ.ToString
+                    um = clGriglia_Base.E_UM.kWh.ToString
 
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
                     For Each u As TERMOLOG.Archivi.Edificio.UnitàImmobiliare In Risultati_DettagliImpianto_2013.UnitàImmobiliari

@@ -625,7 +625,7 @@ Partial Public Class clStampaL10_sf
                             If Not centralizzatoH Then Exit For
                         End If
                     Next
-                    um = clGriglia_Base.E_UM.MJ.ToString
+                    um = clGriglia_Base.E_UM.kWh.ToString
                 Case clGriglia_EnergiaPrimaria.E_TABELLA.Producibilita_InSitu_PerServizio_Pompe
                     For Each ui As UnitàImmobiliare In CType(Risultati_DettagliImpianto_2013.UnitàImmobiliari, List(Of UnitàImmobiliare))
                         If Me(ui.GUID) = False Then Continue For
