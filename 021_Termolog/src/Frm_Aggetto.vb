@@ -263,6 +263,8 @@ Public Class frm_Aggetto
             Exit Sub
         End If
 
+        If Not CampiNumericiValidi() Then Exit Sub
+
         Select Case Aggetto.tipoAggetto
             Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.OSTRUZIONE_ESTERNA
                 If Not chkOstruzioneEsterna_SpecificaAngolo.Checked Then
@@ -304,6 +306,7 @@ Public Class frm_Aggetto
                 If a = 0 And H = 0 Then
                     MsgBox(My.Resources.I_parametri_a_e_H_dell_aggetto, MsgBoxStyle.Information, My.Resources.Attenzione)
                     txtAggettoOrizzontale_a.Focus()
+                    Exit Sub
                 End If
                 txtAggettoOrizzontale_a.Text = Math.Abs(CDbl(txtAggettoOrizzontale_a.Text))
                 txtAggettoOrizzontale_H.Text = Math.Abs(CDbl(txtAggettoOrizzontale_H.Text))
@@ -327,6 +330,25 @@ Public Class frm_Aggetto
                 txtAggettoVerticale_SX_c.Text = Math.Abs(CDbl(txtAggettoVerticale_SX_c.Text))
                 txtAggettoVerticale_SX_B.Text = Math.Abs(CDbl(txtAggettoVerticale_SX_B.Text))
                 txtAggettoVerticale_SX_d.Text = Math.Abs(CDbl(txtAggettoVerticale_SX_d.Text))
+
+            Case Archivi.Edificio.clAggetto.e_TIPOAGGETTO.AGGETTO_VERTICALE_DESTRO
+                Dim c As Double, B As Double, d As Double
+                c = txtAggettoVerticale_DX_c.Text
+                B = txtAggettoVerticale_DX_B.Text
+                d = txtAggettoVerticale_DX_d.Text
+                If B = 0 Then
+                    MsgBox(My.Resources.Il_parametro_B_dell_aggetto_è_0, MsgBoxStyle.Information, My.Resources.Attenzione)
+                    txtAggettoVerticale_DX_B.Focus()
+                    Exit Sub
+                End If
+                If d = 0 Then
+                    MsgBox(My.Resources.Il_parametro_d_dell_aggetto_è_, MsgBoxStyle.Information, My.Resources.Attenzione)
+                    txtAggettoVerticale_DX_d.Focus()
+                    Exit Sub
+                End If
+                txtAggettoVerticale_DX_c.Text = Math.Abs(CDbl(txtAggettoVerticale_DX_c.Text))
+                txtAggettoVerticale_DX_B.Text = Math.Abs(CDbl(txtAggettoVerticale_DX_B.Text))
+                txtAggettoVerticale_DX_d.Text = Math.Abs(CDbl(txtAggettoVerticale_DX_d.Text))
         End Select
 
         ' Id 0 marks a new item. The message differs between a new item and an existing one, and
@@ -348,6 +370,20 @@ Public Class frm_Aggetto
         End If
 
     End Sub
+
+    Private Function CampiNumericiValidi() As Boolean
+        For Each t As TextBox In New TextBox() {txtOstruzioneEsterna_Angolo, txtOstruzioneEsterna_d, txtOstruzioneEsterna_h,
+            txtAggettoOrizzontale_a, txtAggettoOrizzontale_b, txtAggettoOrizzontale_H,
+            txtAggettoVerticale_SX_B, txtAggettoVerticale_SX_c, txtAggettoVerticale_SX_d,
+            txtAggettoVerticale_DX_B, txtAggettoVerticale_DX_c, txtAggettoVerticale_DX_d}
+            If t.Visible AndAlso Not IsNumeric(t.Text) Then
+                MsgBox("Valore numerico non valido.", MsgBoxStyle.Information, My.Resources.Attenzione)
+                t.Focus()
+                Return False
+            End If
+        Next
+        Return True
+    End Function
 
     Private Sub cmdAnnulla_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAnnulla.Click
         ' Close still goes through FormClosing, which asks for confirmation when there are unsaved
@@ -475,6 +511,7 @@ Public Class frm_Aggetto
 
     Private Sub AggiornaTipo()
         On Error Resume Next
+        Dim tipoPrecedente As Archivi.Edificio.clAggetto.e_TIPOAGGETTO = Aggetto.tipoAggetto
 
         PictureOstruzioneEsterna.Visible = False
         PictureAggettoOrizzontale.Visible = False
@@ -507,7 +544,7 @@ Public Class frm_Aggetto
                     ' name while StoCaricando is set, but a later type change replaces it.
                     If Not pModificatoAMano OrElse txtDescrizione.Text = "" Then txtDescrizione.Text = "Nuova ostruzione esterna"
                 Else
-                    If Not StoCaricando Then txtDescrizione.Text = "Ostruzione esterna"
+                    If Not StoCaricando AndAlso Aggetto.tipoAggetto <> tipoPrecedente Then txtDescrizione.Text = "Ostruzione esterna"
                 End If
                 txtDescrizione.Focus()
 
@@ -517,7 +554,7 @@ Public Class frm_Aggetto
                 If Aggetto.Id = 0 Then
                     If Not pModificatoAMano OrElse txtDescrizione.Text = "" Then txtDescrizione.Text = "Nuovo aggetto orizzontale"
                 Else
-                    If Not StoCaricando Then txtDescrizione.Text = "Aggetto orizzontale"
+                    If Not StoCaricando AndAlso Aggetto.tipoAggetto <> tipoPrecedente Then txtDescrizione.Text = "Aggetto orizzontale"
                 End If
                 txtDescrizione.Focus()
 
@@ -527,7 +564,7 @@ Public Class frm_Aggetto
                 If Aggetto.Id = 0 Then
                     If Not pModificatoAMano OrElse txtDescrizione.Text = "" Then txtDescrizione.Text = "Nuovo aggetto verticale sinistro"
                 Else
-                    If Not StoCaricando Then txtDescrizione.Text = "Aggetto verticale sinistro"
+                    If Not StoCaricando AndAlso Aggetto.tipoAggetto <> tipoPrecedente Then txtDescrizione.Text = "Aggetto verticale sinistro"
                 End If
                 txtDescrizione.Focus()
 
@@ -537,7 +574,7 @@ Public Class frm_Aggetto
                 If Aggetto.Id = 0 Then
                     If Not pModificatoAMano OrElse txtDescrizione.Text = "" Then txtDescrizione.Text = "Nuovo aggetto verticale destro"
                 Else
-                    If Not StoCaricando Then txtDescrizione.Text = "Aggetto verticale destro"
+                    If Not StoCaricando AndAlso Aggetto.tipoAggetto <> tipoPrecedente Then txtDescrizione.Text = "Aggetto verticale destro"
                 End If
                 txtDescrizione.Focus()
 
