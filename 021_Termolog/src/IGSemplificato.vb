@@ -168,9 +168,10 @@ Public Class IGSemplificato
     End Sub
 
     ''' <summary>
-    ''' Sets the counters so the next letter follows the last key in the dictionary. For "C" the
-    ''' next is "D"; for "AC", progressivoLettera = 3 and progressivoLettera2 = 0, so the next is
-    ''' "AD". With an empty dictionary the sequence starts again at "A".
+    ''' Sets the counters so the next letter follows the highest key (longest, then alphabetical),
+    ''' whatever the dictionary order after deletions. For "C" the next is "D"; for "AC",
+    ''' progressivoLettera = 3 and progressivoLettera2 = 0, so the next is "AD"; after "Z" comes
+    ''' "AA". With an empty dictionary the sequence starts again at "A".
     ''' </summary>
     Private Sub initProgressivoLettera()
         Dim primaLettera, secondaLettera As Char
@@ -178,7 +179,7 @@ Public Class IGSemplificato
         secondaLettera = Nothing
         If dictCoppiePunti.Count > 0 Then
             Dim key As String
-            key = dictCoppiePunti.Keys.Last
+            key = dictCoppiePunti.Keys.OrderBy(Function(k) k.Split("|")(0).Length).ThenBy(Function(k) k.Split("|")(0), StringComparer.Ordinal).Last
             primaLettera = key.Split("|")(0).Substring(0, 1)
             If key.Split("|")(0).Length > 1 Then
                 secondaLettera = key.Split("|")(0).Substring(0, 1)
@@ -189,6 +190,10 @@ Public Class IGSemplificato
                 progressivoLettera2 = Asc(secondaLettera) - 65
             Else
                 progressivoLettera2 = -1
+            End If
+            If progressivoLettera > 25 Then
+                progressivoLettera = 0
+                progressivoLettera2 += 1
             End If
 
         Else
@@ -600,6 +605,7 @@ Public Class IGSemplificato
 
                     MsgBox(My.Resources.IGs_Ora_puoi_ripassare_sul_filo_interno_tutte_le_pareti_che_, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, My.Resources.Attenzione)
                 End If
+                dlg.Dispose()
                 ' The calibration segment is never stored as a wall. Only the scale is kept.
                 Me.pMdd = New Point(0, 0)
                 Me.pMuu = New Point(0, 0)
@@ -759,7 +765,7 @@ Public Class IGSemplificato
                     Dim wrapMode As New System.Drawing.Imaging.ImageAttributes()
                     wrapMode.SetColorKey(Color.White, Color.White)
 
-                    e.Graphics.DrawImage(pImmaginePrima, New Rectangle(x, y, W, H), 0, 0, pW, pH, System.Drawing.GraphicsUnit.Pixel, wrapMode)
+                    e.Graphics.DrawImage(pImmaginePrima, New Rectangle(x, y, W, H), 0, 0, pImmaginePrima.Width, pImmaginePrima.Height, System.Drawing.GraphicsUnit.Pixel, wrapMode)
 
                 End If
 
@@ -833,6 +839,7 @@ Public Class IGSemplificato
 
 
             End If
+            penSnapMag.Dispose()
             ' disegnamo la misurazione
 
             If pMuu.X <> 0 And pMuu.Y <> 0 And pMdd.X <> 0 And pMdd.Y <> 0 Then
@@ -926,9 +933,11 @@ Public Class IGSemplificato
 
                     ' The length and the IGs_ESTERNO label go on opposite sides of the line. m
                     ' sends IGs_ESTERNO to the side the arrow points to.
-                    e.Graphics.DrawString(lunghezza.ToString("0.00") & " m", New Font("Tahoma", dimensioneTesto, FontStyle.Bold), Brushes.Black, 0, -15 * m, strfmt)
+                    Dim fontMisura As New Font("Tahoma", dimensioneTesto, FontStyle.Bold)
+                    e.Graphics.DrawString(lunghezza.ToString("0.00") & " m", fontMisura, Brushes.Black, 0, -15 * m, strfmt)
 
-                    e.Graphics.DrawString(My.Resources.IGs_ESTERNO, New Font("Tahoma", dimensioneTesto, FontStyle.Bold), Brushes.Black, 0, 15 * m, strfmt)
+                    e.Graphics.DrawString(My.Resources.IGs_ESTERNO, fontMisura, Brushes.Black, 0, 15 * m, strfmt)
+                    fontMisura.Dispose()
 
                     e.Graphics.ResetTransform()
                     strfmt.Dispose()
@@ -942,6 +951,7 @@ Public Class IGSemplificato
         ' in the grid is drawn yellow.
         For Each kvp As KeyValuePair(Of String, Point()) In dictCoppiePunti
 
+            If pen IsNot Nothing Then pen.Dispose()
             If SegmentoSelezionatoInGriglia(kvp.Key) Then
                 pen = New Pen(Color.Yellow, 3)
             Else
@@ -1026,7 +1036,9 @@ Public Class IGSemplificato
 
             End If
             If btnMostraNascondiTesto.Checked Then
-                e.Graphics.DrawString(kvp.Key.Split("|")(0), New Font("Tahoma", dimensioneTesto, FontStyle.Bold), Brushes.Black, 0, -5 * m, strfmt)
+                Dim fontParete As New Font("Tahoma", dimensioneTesto, FontStyle.Bold)
+                e.Graphics.DrawString(kvp.Key.Split("|")(0), fontParete, Brushes.Black, 0, -5 * m, strfmt)
+                fontParete.Dispose()
             End If
 
 
@@ -1653,7 +1665,9 @@ Public Class IGSemplificato
                 ' reloads it from there. Any earlier file with that name is deleted first.
                 percorso = System.IO.Path.Combine(pFolderTemp, "ImgPiantinaAPESmart.png")
                 If IO.File.Exists(percorso) Then IO.File.Delete(percorso)
-                Me.convertBase64StringToImage(Archivi.ClGlobal.prog.Wizard.immaginePiantina).Save(percorso, Imaging.ImageFormat.Png)
+                Using imgPiantina As Image = Me.convertBase64StringToImage(Archivi.ClGlobal.prog.Wizard.immaginePiantina)
+                    imgPiantina.Save(percorso, Imaging.ImageFormat.Png)
+                End Using
                 pNomeFile = percorso
                 Aggiorna()
             End If
