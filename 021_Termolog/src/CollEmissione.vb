@@ -8,13 +8,15 @@ Public Class CollEmissione
     Inherits List(Of Emissione)
 #Region "Salvataggio"
     Public Sub SalvaXML(guid_ui As String)
-        On Error Resume Next
         Dim fnome As String = IO.Path.Combine(folderTemp, "Emissione_" & guid_ui & ".xml")
         Dim sw As New IO.StreamWriter(fnome)
-        Dim writer As New Xml.XmlTextWriter(sw)
-        WriteXml(writer)
-        writer.Close()
-        sw.Close()
+        Try
+            Dim writer As New Xml.XmlTextWriter(sw)
+            WriteXml(writer)
+            writer.Close()
+        Finally
+            sw.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Loaded entries are appended to the current list. A missing file returns with the list

@@ -8,17 +8,17 @@ Public Class CollRegolazione
 	Inherits List(Of Regolazione)
 #Region "Salvataggio"
     Public Sub SalvaXML(guid_ui As String)
-        ' Any failing statement, such as an unreachable temp folder, is skipped and the caller
-        ' gets no error. The file may then be partial or absent.
-        On Error Resume Next
         Dim fnome As String = IO.Path.Combine(folderTemp, "Regolazione_Relazione_" & guid_ui & ".xml")
         Dim sw As New IO.StreamWriter(fnome)
-        Dim writer As New Xml.XmlTextWriter(sw)
-        WriteXml(writer)
-        ' The writer is closed first so its buffered XML reaches the stream before the stream
-        ' closes.
-        writer.Close()
-        sw.Close()
+        Try
+            Dim writer As New Xml.XmlTextWriter(sw)
+            WriteXml(writer)
+            ' The writer is closed first so its buffered XML reaches the stream before the stream
+            ' closes.
+            writer.Close()
+        Finally
+            sw.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Loaded entries are appended and the list is not cleared first. A missing file leaves the

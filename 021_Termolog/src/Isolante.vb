@@ -57,17 +57,19 @@ Public Class CollIsolante
     Inherits System.Collections.Generic.List(Of Isolante)
 
     Sub SalvaXML(ByVal guid_ui As String)
-        On Error Resume Next
 
         Dim fileStrutture As String = System.IO.Path.Combine(ClGlobal.folderTemp, "Isolante_" & guid_ui & ".xml")
 
         ' StreamWriter opened on a path replaces any existing file.
         Dim sw As New StreamWriter(fileStrutture)
-        Dim writer As New XmlTextWriter(sw)
-        Me.WriteXml(writer)
+        Try
+            Dim writer As New XmlTextWriter(sw)
+            Me.WriteXml(writer)
 
-        writer.Close()
-        sw.Close()
+            writer.Close()
+        Finally
+            sw.Close()
+        End Try
 
     End Sub
 
