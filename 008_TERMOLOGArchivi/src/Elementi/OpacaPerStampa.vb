@@ -1931,9 +1931,9 @@ Public Class OpacaPerStampa
                     If Gc_massima < Gc Then
                         NStrato_Gc_massima = j
                         Gc_massima = Gc
-                        ' Interface label for layer index j is the letter pair Chr(64+j-1) and
-                        ' Chr(64+j). For example, j = 2 gives "A-B" and j = 3 gives "B-C".
-                        interfaccia_Gc_massima = Chr(64 + NStrato_Gc_massima - 1) & "-" & Chr(64 + NStrato_Gc_massima)
+                        ' Interface label for layer index j, see EtichettaInterfaccia. For example,
+                        ' with an inner Tipo 0 layer j = 2 gives "A-B" and j = 3 gives "B-C".
+                        interfaccia_Gc_massima = EtichettaInterfaccia(NStrato_Gc_massima)
                         mese_Gc_massima = MonthName(i, False)
 
                     End If
@@ -1966,7 +1966,7 @@ Public Class OpacaPerStampa
                 ' ends the method. Its message replaces "Condensa assente", and the summary of the
                 ' largest accumulation below is skipped.
                 If Not ClGlobal.CondensaAccettabile(Ma, MA_limite, pRo, pLamb, opaca.Materiali(j).Tipo, pSpess, True, progettoCorrente.IsLombardia) Then
-                    interfaccia_Ma_massima = Chr(64 + j - 1) & "-" & Chr(64 + j)
+                    interfaccia_Ma_massima = EtichettaInterfaccia(j)
                     pesitoVerificaCondensaInterstiziale = "Interfaccia " & interfaccia_Ma_massima _
                                     & vbCrLf & " - Condensa eccessiva: " & Format(Ma, "0.0000") & " > " & Format(MA_limite, "0.0000") & " kg/m²"
                     esitoVerificaCI = True
@@ -1983,12 +1983,21 @@ Public Class OpacaPerStampa
         ' reports the interface and amount of the largest accumulation. When nothing accumulated,
         ' the default "Condensa assente" stays.
         If Not esitoVerificaCI And Ma_massima > 0 Then
-            interfaccia_Ma_massima = Chr(64 + NStrato_Ma_massima - 1) & "-" & Chr(64 + NStrato_Ma_massima)
+            interfaccia_Ma_massima = EtichettaInterfaccia(NStrato_Ma_massima)
 
             pesitoVerificaCondensaInterstiziale = "Interfaccia " & interfaccia_Ma_massima _
                             & " - Formazione di condensa: " & Format(Ma_massima, "0.0000") & " kg/m²"
         End If
     End Sub
+
+    ''' <summary>
+    ''' Node j lies between layers j-1 and j, lettered as in the layer table: Tipo 0 layers are
+    ''' "Add", the others A, B, ... in order, and node 0 starts from "Interno".
+    ''' </summary>
+    Private Function EtichettaInterfaccia(j As Integer) As String
+        Dim lettere As Integer = opaca.Materiali.Take(j).Count(Function(m) m.Tipo <> 0)
+        Return If(j = 0, "Interno", If(opaca.Materiali(j - 1).Tipo = 0, "Add", Chr(64 + lettere))) & "-" & If(opaca.Materiali(j).Tipo = 0, "Add", Chr(65 + lettere))
+    End Function
 #End Region
 
 #Region "Pressioni e Temperature"

@@ -222,7 +222,10 @@ Partial Public Class clComputo
                     CondensaComplano = CondensaAccumulata(numCalcoliGlaser - 1, i)
 
                     If TERMOLOG.Archivi.ClGlobal.CondensaAccettabile(CondensaComplano, condensaMax, Ro, lda, st.Materiali(i).Tipo, Spess, True, TERMOLOG.Archivi.ClGlobal.prog.IsLombardia) = False Then
-                        Dim codStr As String = Chr(64 + i - 1) & "-" & Chr(64 + i)
+                        ' Node i lies between layers i-1 and i, lettered as in the printed layer table:
+                        ' Tipo 0 layers are "Add", the others A, B, ... in order.
+                        Dim lettere As Integer = st.Materiali.Take(i).Count(Function(m) m.Tipo <> 0)
+                        Dim codStr As String = If(i = 0, "Interno", If(st.Materiali(i - 1).Tipo = 0, "Add", Chr(64 + lettere))) & "-" & If(st.Materiali(i).Tipo = 0, "Add", Chr(65 + lettere))
                         Messaggio = "Interfaccia " & codStr & vbCrLf &
                                     "Condensa eccessiva: " & vbCrLf &
                                     Format(CondensaComplano, "0.00") & " > " & Format(condensaMax, "0.00") & " kg/m²"
