@@ -42,8 +42,8 @@ Partial Public Class clComputo
 
         Dim Current_ConfigurazioneQTO As Integer = -1
         Dim Current_Local As Integer = -1
-        ' "-" means no room. Using 0 rather than -1 steers the choice below to the zone case
-        ' rather than the building case. A room actually named "-" replaces this 0 with its id.
+        ' "-" means no room. Below, 0 leads to the zone case when Zona matches and to the
+        ' building case when it does not. A room actually named "-" replaces this 0 with its id.
         If Locale = "-" Then Current_Local = 0
 
         With prog.IstanzaProprieta
@@ -68,10 +68,9 @@ Partial Public Class clComputo
                 For curlocale = 1 To .gb_Zone(curZona).numLoc
                     ' A repeated room id makes this Add fail and the first name is kept.
                     _dizionarioIDLocaliNomi.Add(.gb_Zone(curZona).idLocale(curlocale), .gb_Zone(curZona).Locali_Nomi(curlocale))
-                    ' Room names are searched in every zone, not only the one named by Zona, and
-                    ' the last match wins. With a matched zone, the room case then filters by that
-                    ' room id alone, even if the room sits in another zone.
-                    If .gb_Zone(curZona).Locali_Nomi(curlocale) = Locale Then Current_Local = .gb_Zone(curZona).idLocale(curlocale)
+                    ' Room names are searched only in zones named by Zona, and the last match
+                    ' wins. The room case then filters by that room id alone.
+                    If .gb_Zone(curZona).Nome = Zona AndAlso .gb_Zone(curZona).Locali_Nomi(curlocale) = Locale Then Current_Local = .gb_Zone(curZona).idLocale(curlocale)
                 Next
             Next
 
@@ -84,11 +83,9 @@ Partial Public Class clComputo
             ' An empty guidUI leaves SelectionCase at 5, so every dispersion in the project is
             ' summed whatever Zona and Locale hold.
             If guidUI <> "" Then
-                ' Building case: neither name matched. Locale "-" sets Current_Local to 0, so a
-                ' "-" room with an unmatched zone name fails this test. An unmatched zone with a
-                ' matched room also fails it. Both fall through every branch, SelectionCase stays
-                ' 5 and nothing is filtered.
-                If Current_ConfigurazioneQTO = -1 AndAlso Current_Local = -1 Then
+                ' Building case: the zone name matched nothing. Current_Local below 1 covers both
+                ' the "-" marker (0) and no match (-1); a room only matches inside a matched zone.
+                If Current_ConfigurazioneQTO = -1 AndAlso Current_Local < 1 Then
                     SelectionCase = 0
                 Else
                     ' Zone case. Current_Local below 1 covers both the "-" marker (0) and a room
@@ -639,92 +636,91 @@ Partial Public Class clComputo
                             With FinestraQTO
                                 .Quantità.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                 .SupTot.Esterno += curDispersione.AreaLorda
-                                ' NArchitravi rises by Serramento_Numero, but LArchitravi adds a
-                                ' single width. A record of 3 windows 1.2 wide adds 3 lintels and
-                                ' 1.2 of lintel length.
+                                ' NArchitravi rises by Serramento_Numero, and LArchitravi adds the
+                                ' width times that count. A record of 3 windows 1.2 wide adds 3
+                                ' lintels and 3.6 of lintel length.
                                 .NArchitravi.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                .LArchitravi.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                .LArchitravi.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                 ' The reveal length adds 0.0. Only AImbotte takes
                                 ' Serramento_Imbotte.
                                 .Imbotte.Esterno += 0.0
                                 .AImbotte.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                 .NDavanzali.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                ' Sill length, like lintel length, is the window width added once
-                                ' per record.
-                                .LDavanzali.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                ' Sill length is the window width times Serramento_Davanzale_Numero.
+                                .LDavanzali.Esterno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                 Select Case curDispersione.Direzione
                                     Case "N" 'N
                                         .Quantità.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.N += curDispersione.AreaLorda
                                         .NArchitravi.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.N += 0.0
                                         .AImbotte.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.N += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "S" 'S
                                         .Quantità.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.S += curDispersione.AreaLorda
                                         .NArchitravi.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.S += 0.0
                                         .AImbotte.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.S += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "W" 'W
                                         .Quantità.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.W += curDispersione.AreaLorda
                                         .NArchitravi.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.W += 0.0
                                         .AImbotte.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.W += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "E" 'E
                                         .Quantità.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.E += curDispersione.AreaLorda
                                         .NArchitravi.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.E += 0.0
                                         .AImbotte.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.E += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "NE" 'NE
                                         .Quantità.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.NE += curDispersione.AreaLorda
                                         .NArchitravi.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.NE += 0.0
                                         .AImbotte.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.NE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "NW" 'NW
                                         .Quantità.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.NW += curDispersione.AreaLorda
                                         .NArchitravi.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.NW += 0.0
                                         .AImbotte.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.NW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "SE" 'SE
                                         .Quantità.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.SE += curDispersione.AreaLorda
                                         .NArchitravi.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.SE += 0.0
                                         .AImbotte.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.SE += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "SW" 'SW
                                         .Quantità.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.SW += curDispersione.AreaLorda
                                         .NArchitravi.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.SW += 0.0
                                         .AImbotte.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.SW += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     Case "-"
                                 End Select
                             End With
@@ -734,11 +730,11 @@ Partial Public Class clComputo
                                     .Quantità.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                     .SupTot.Interno += curDispersione.AreaLorda
                                     .NArchitravi.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                    .LArchitravi.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                    .LArchitravi.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                     .Imbotte.Interno += 0.0
                                     .AImbotte.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                     .NDavanzali.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                    .LDavanzali.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                    .LDavanzali.Interno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                 End With
                             Else
                                 If curDispersione.Verso.ToLower = "terreno" Then
@@ -746,11 +742,11 @@ Partial Public Class clComputo
                                         .Quantità.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .SupTot.Terreno += curDispersione.AreaLorda
                                         .NArchitravi.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                        .LArchitravi.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LArchitravi.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                         .Imbotte.Terreno += 0.0
                                         .AImbotte.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                         .NDavanzali.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                        .LDavanzali.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                        .LDavanzali.Terreno += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                     End With
                                 Else
                                     ' Same non-exclusive pair of checks as for walls.
@@ -759,11 +755,11 @@ Partial Public Class clComputo
                                             .Quantità.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                             .SupTot.ZNR += curDispersione.AreaLorda
                                             .NArchitravi.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                            .LArchitravi.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                            .LArchitravi.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                             .Imbotte.ZNR += 0.0
                                             .AImbotte.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                             .NDavanzali.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                            .LDavanzali.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                            .LDavanzali.ZNR += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                         End With
                                     End If
                                     If curDispersione.Verso_Edificio_Confinante_Riscaldato(prog) = True Then
@@ -771,11 +767,11 @@ Partial Public Class clComputo
                                             .Quantità.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                             .SupTot.Confinante += curDispersione.AreaLorda
                                             .NArchitravi.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
-                                            .LArchitravi.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                            .LArchitravi.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Numero")
                                             .Imbotte.Confinante += 0.0
                                             .AImbotte.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Imbotte")
                                             .NDavanzali.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
-                                            .LDavanzali.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza")
+                                            .LDavanzali.Confinante += dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Larghezza") * dizionarioDisp("Serramenti")(curDispersione.IDDispersione)("Serramento_Davanzale_Numero")
                                         End With
                                     End If
                                 End If
