@@ -173,27 +173,27 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                             End If
                             ' Ground-facing surfaces and surfaces towards an unheated space facing
                             ' outside are never counted as load-bearing structure.
-                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
+                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then Area_StruttureElevazione += Area_Dispers
                         Case "pavimento"
-                            ' Only a Verso exactly equal to "znr vs esterno" is excluded here. A
+                            ' Only a Verso exactly equal to "da zona non riscaldata verso esterno" is excluded here. A
                             ' longer text that starts with it still counts.
-                            If Verso <> "znr vs esterno".ToLower Then Area_Solai += Area_Dispers
-                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then
+                            If Verso <> "da zona non riscaldata verso esterno" Then Area_Solai += Area_Dispers
+                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then
                                 Area_StruttureElevazione += Area_Dispers
                             End If
                             If Verso.Contains("interno") Then
                                 Area_PavimentazioneInterna += Area_Dispers
-                            ElseIf Verso.Contains("terreno") OrElse Verso.Contains("znr vs esterno") OrElse Verso.Contains("esterno") Then
+                            ElseIf Verso.Contains("terreno") OrElse Verso.Contains("da zona non riscaldata verso esterno") OrElse Verso.Contains("esterno") Then
                             Else
                                 Area_PavimentazioneInterna += Area_Dispers
                             End If
                         Case "porta"
-                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
+                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then Area_StruttureElevazione += Area_Dispers
                     End Select
 
                 Case E_TIPO_STRUTTURA.FINESTRA
 
-                    If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
+                    If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then Area_StruttureElevazione += Area_Dispers
 
 
                 Case E_TIPO_STRUTTURA.STRU_VS_TERRENO 'vs terreno
@@ -206,7 +206,7 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
 
                     If Verso.Contains("interno") Then
                         Area_PavimentazioneInterna += Area_Dispers
-                    ElseIf Verso.Contains("terreno") OrElse Verso.Contains("znr vs esterno") OrElse Verso.Contains("esterno") Then
+                    ElseIf Verso.Contains("terreno") OrElse Verso.Contains("da zona non riscaldata verso esterno") OrElse Verso.Contains("esterno") Then
                     Else
                         Area_PavimentazioneInterna += Area_Dispers
                     End If
@@ -241,21 +241,21 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                                 End If
                             End If
 
-                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
+                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then Area_StruttureElevazione += Area_Dispers
                         Case "pavimento"
-                            If Verso <> "znr vs esterno" Then Area_Solai += Area_Dispers
-                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then
+                            If Verso <> "da zona non riscaldata verso esterno" Then Area_Solai += Area_Dispers
+                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then
                                 Area_StruttureElevazione += Area_Dispers
                             End If
                             If Verso.Contains("interno") Then
                                 Area_PavimentazioneInterna += Area_Dispers
-                            ElseIf Verso.Contains("terreno") OrElse Verso.Contains("znr vs esterno") OrElse Verso.Contains("esterno") Then
+                            ElseIf Verso.Contains("terreno") OrElse Verso.Contains("da zona non riscaldata verso esterno") OrElse Verso.Contains("esterno") Then
                             Else
                                 Area_PavimentazioneInterna += Area_Dispers
                             End If
 
                         Case "porta"
-                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("znr vs esterno") Then Area_StruttureElevazione += Area_Dispers
+                            If Not Verso.StartsWith("terreno") AndAlso Not Verso.StartsWith("da zona non riscaldata verso esterno") Then Area_StruttureElevazione += Area_Dispers
                     End Select
 
             End Select
@@ -299,7 +299,7 @@ Partial Public Class clComputo : Inherits List(Of clVoce) : Implements IXmlSeria
                 If Verso <> "esterno" AndAlso Verso <> "locale interno alla zona" Then interno = True  'serve per conteggiare le superfici esterne nei risultati computo
 
                 ' Only these two Verso values are left out of the outside-only surface.
-                If Verso = "znr verso esterno" OrElse Verso = "locale interno alla zona" Then
+                If Verso = "da zona non riscaldata verso esterno" OrElse Verso = "locale interno alla zona" Then
                     SuperficieSoloEsterno += 0
                     esterno = True
                 Else
