@@ -230,9 +230,9 @@ Partial Public Class clComputo
     ''' <para><paramref name="Tipo">Dichiara la riferimento .Tipo della struttura HOMER</paramref>.</para>
     ''' </summary>
     Private Function IncorporaOpaca(id As Integer, ByRef Tipo As String, ByRef disposizione As String) As Archivi.Elementi.Opaca
-        ' On Error Resume Next lets a failed read go on silently: the object is still cached under
-        ' id, so the same id is never read again for this instance, and if an error hits the
-        ' ToLower lines, Tipo and disposizione keep whatever the caller passed in.
+        ' On Error Resume Next is active. A read that finds no row (Id left at 0) is neither cached
+        ' nor returned, and if an error hits the ToLower lines, Tipo and disposizione keep
+        ' whatever the caller passed in.
         On Error Resume Next
         Dim retVal As Archivi.Elementi.Opaca
         'se la strutturale opaca dovesse appartenere all'ANIDROIDE EQUIVALENTE tra tante allora si verifica che nel dizionario allDBopache sia già indidcizzata se no la legge dal DB se sì la prende dal dizionario
@@ -241,6 +241,7 @@ Partial Public Class clComputo
         Else
             retVal = New Archivi.Elementi.Opaca(Nothing, Archivi.ClGlobal.folderTemp)
             retVal.RetrieveFromId(nomeDB, id, False, cnn)
+            If retVal.Id = 0 Then Return Nothing
             DizionarioDB_Opache.Add(id, retVal)
         End If
         ' Tipo and disposizione come back lowercased, so callers must compare them against
@@ -268,6 +269,7 @@ Partial Public Class clComputo
         If retVal Is Nothing Then
             retVal = New Archivi.Elementi.Opaca(Nothing, Archivi.ClGlobal.folderTemp)
             retVal.RetrieveFromDescrizione(nomeDB, nome, False, cnn)
+            If retVal.Id = 0 Then Return Nothing
             ' The key is the Id read from the database, not the name. If that Id is already
             ' cached, Add raises an error that On Error Resume Next swallows, and the new object
             ' is returned but not cached.
@@ -327,6 +329,7 @@ Partial Public Class clComputo
             retVal = New Archivi.Elementi.Pavimento(Nothing, ClGlobal.folderTemp)
             ' A floor is read through the connection only, without nomeDB.
             retVal.RetrieveFromId(id, cnn)
+            If retVal.Id = 0 Then Return Nothing
             DizionarioDB_Pavimento.Add(id, retVal)
         End If
         Return retVal
