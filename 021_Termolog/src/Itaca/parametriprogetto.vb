@@ -198,6 +198,8 @@ Namespace Itaca
                 aProprietà.Add("Superficie totale Netta", SupTotNetta)
                 aProprietà.Add("Superficie totale Lorda al netto delle aperture", SupTotLordaNA)
                 aProprietà.Add("Superficie totale Netta al netto delle aperture", SupTotNettaNA)
+                aProprietà.Add("Perimetro totale Lordo", PerTotLordo)
+                aProprietà.Add("Perimetro totale Netto", PerTotNetto)
                 Return aProprietà
             End Get
         End Property
