@@ -49,6 +49,10 @@ Partial Public Class ctrRisultatiDetrazioni
                     Err.Clear()
                     EsportazioneCompleta(sfd.FileName, status)
                     esportato = (Err.Number = 0)
+                    If Not esportato Then
+                        status.Hide()
+                        MsgBox(Err.Description, MsgBoxStyle.Critical, My.Resources.Attenzione)
+                    End If
                 End Using
                 ' Offers to open the file only if the save raised no error and one is on disk.
                 If esportato AndAlso File.Exists(sfd.FileName) Then
