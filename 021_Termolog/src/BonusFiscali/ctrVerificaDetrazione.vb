@@ -175,6 +175,10 @@ Public Class ctrVerificaDetrazione
         RaiseEvent Analisi(Me, Me.VerificaDetrazione)
     End Sub
 
+    Private Sub ctrVerificaDetrazione_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        fontSelezionato.Dispose()
+    End Sub
+
 #End Region
 
 End Class

@@ -206,6 +206,10 @@ Public Class ctrPiastrellaCAM
         RaiseEvent Analisi(Me, VerificaCAM)
     End Sub
 
+    Private Sub ctrPiastrellaCAM_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        fontSelezionato.Dispose()
+    End Sub
+
 #End Region
 
 End Class

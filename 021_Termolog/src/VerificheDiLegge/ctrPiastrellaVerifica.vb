@@ -192,6 +192,10 @@ Public Class ctrPiastrellaVerifica
         RaiseEvent Analisi(Me, VerificaDetrazione)
     End Sub
 
+    Private Sub ctrPiastrellaVerifica_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        fontSelezionato.Dispose()
+    End Sub
+
 #End Region
 
 #Region "New"
