@@ -1,0 +1,56 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports TERMOLOG.Archivi
+Imports Xunit
+
+' Issue 116 (G): the extended APE V5 export's identifiers, cadastral sub-units and pre-export checks.
+Public Class Issue116GTests
+
+    Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Esegui(o As Object, nome As String, ParamArray args As Object()) As Object
+        Return o.GetType().GetMethod(nome, Tutti).Invoke(o, args)
+    End Function
+
+    ''' <summary>A braced id of exactly 38 characters and a description of exactly 100 are written whole; a longer
+    ''' description is cut to 100 characters, not 99.</summary>
+    <Fact> Sub Id_e_descrizione_al_limite_restano_interi()
+        Dim esporta = FormatterServices.GetUninitializedObject(GetType(Termolog.EstesoV5))
+        Dim id = "{" & Guid.NewGuid().ToString().ToUpper() & "}"
+        Assert.Equal(id, Esegui(esporta, "GetCampoID", id))
+        Dim cento = New String("a"c, 100)
+        Assert.Equal(cento, Esegui(esporta, "GetDescrizione100", cento))
+        Assert.Equal(cento, Esegui(esporta, "GetDescrizione100", cento & "b"))
+    End Sub
+
+    ''' <summary>Sub-units "1;3,5;7,10;11,9": the ranges after the first and the loose number give exactly
+    ''' 5, 6, 7, 10, 11, 9 in altriSubalterni, with no empty entry after them.</summary>
+    <Fact> Sub Subalterni_oltre_il_primo_intervallo_senza_voci_vuote()
+        Dim esporta = FormatterServices.GetUninitializedObject(GetType(Termolog.EstesoV5))
+        Dim metodo = GetType(Termolog.EstesoV5).GetMethod("SetSubalterni", Tutti)
+        Dim args = {Activator.CreateInstance(metodo.GetParameters()(0).ParameterType.GetElementType()), "1;3,5;7,10;11,9"}
+        metodo.Invoke(esporta, args)
+        Dim altri = CType(args(0).GetType().GetProperty("altriSubalterni").GetValue(args(0)), String())
+        Assert.Equal({"5", "6", "7", "10", "11", "9"}, altri)
+    End Sub
+
+    ''' <summary>The whole-building check with no unit and a lift linked to another unit: the missing transport
+    ''' link is reported, not counted as linked.</summary>
+    <Fact> Sub Controllo_edificio_senza_trasporto_associato_lo_segnala()
+        Dim d = Path.Combine(Path.GetTempPath(), "g116_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Dim p As New clProgetto(d, True) With {.EdificioNonDotatoDiImpianto_TRA_2013 = False}
+        Dim edi As New Edificio.Edificio(True)
+        edi.Trasporto_Ascensori.Add(New Ascensore With {.GUID_UI = Guid.NewGuid().ToString(), .potenza = 5, .Cd_input = 2})
+        Dim prima = ClGlobal.edificio
+        ClGlobal.edificio = edi
+        Try
+            Dim errori = New Termolog.EstesoV5(edi, edi.GUID, d, p).EsportaCertificatoXML_Controllo(p, Nothing, 50)
+            Assert.Contains("nessun sistema di trasporto associato", errori)
+        Finally
+            ClGlobal.edificio = prima
+        End Try
+    End Sub
+
+End Class
