@@ -100,7 +100,7 @@ Public Class clGeneratoreBase_XML
         altro_Gas_Gasolio_Elettrico = 26
         UTA = 27
         SolareFV = 28
-        ' named by 021's UNI/TS 11300 calculation (cl11300_2017.37's primary energy and CO2: categories that no
+        ' named by 021's UNI/TS 11300 calculation (cl11300_2017.GenerazionePrimarioCO2's primary energy and CO2: categories that no
         ' generator of the archive has)
         Caldaia_a_Condensazione_riferita_al_PCI = 29
         Pompa_Elettrica = 30

@@ -559,7 +559,7 @@ Partial Public Class clInvolucro_2017
 
         Public listaStratiOpaco_Reset As List(Of Archivi.Edificio.clStrato_11300)
         Public R_TOT_opaco_Iniziale As Double
-        ' the cached U limit of the windows facing Verso (clInvolucro_2017.17 fills and reads them)
+        ' the cached U limit of the windows facing Verso (clInvolucro_2017.Funzioni fills and reads them)
         Public Verso As ClGlobal.E_VERSO
         Public ULimite As Double
 
@@ -570,7 +570,7 @@ Partial Public Class clInvolucro_2017
 
         Public listaStratiOpaco_Reset As List(Of Archivi.Edificio.clStrato_11300)
         Public cp_Attuale As Double
-        ' the cached U limit of the structures of CategoriaStruttura facing Verso (clInvolucro_2017.17)
+        ' the cached U limit of the structures of CategoriaStruttura facing Verso (clInvolucro_2017.Funzioni)
         Public CategoriaStruttura As Archivi.ULimiteStruttura.Enum_CategoriaStruttura
         Public Verso As ClGlobal.E_VERSO
         Public ULimite As Double

@@ -196,7 +196,7 @@ Namespace Certificazione
             interventiMultipli_7 = 17
             ristrutturazioneTotale_8 = 18
             sostPompaCaloreRisc_10 = 19
-            ' used by ctrConfrontaIntervento.4.vb and ctrConfrontaIntervento.9.vb
+            ' used by ctrConfrontaIntervento.InitForm.vb and ctrConfrontaIntervento.SchermatureChiusure.vb
             STRUTTURA = 20
             Interventi = 21
             ' used by ctrConfronta_Scenario.2.vb

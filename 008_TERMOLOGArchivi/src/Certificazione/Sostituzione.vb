@@ -85,7 +85,7 @@ Public Class Sostituzione
         SOSTITUZIONE_VETRO_PACCHETTO_INTERNO = 32
         ' named by 021's scenario list (ctrTabConfrontaNew): an electric generator added to supply all the electricity
         GEN_AggiuntaGeneratoreElettricoADaTuttaLEnergiaElettrica = 33
-        ' used by 021 clStampaAsseverazione.15.vb, ctrConfrontaIntervento.4.vb
+        ' used by 021 clStampaAsseverazione.15.vb, ctrConfrontaIntervento.InitForm.vb
         bollitorepompa = 34
         confermainvariato = 35
         SOSTITUZIONE_DI_UNA_COPERTURA_DI_SOTTOTETTI_NON_RISCALDATI = 36

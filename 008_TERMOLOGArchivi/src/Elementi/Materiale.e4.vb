@@ -21,7 +21,7 @@ Namespace Elementi
             ' named by the gbXML importer (016)
             STANDARD = 205
             ' used by 021 EstesoV5.vb: the fictitious layer its "valid layering" check skips; the same check
-            ' with the same message in ctrApeHtml.5 skips INTERCAPEDINE
+            ' with the same message in ctrApeHtml.Valida skips INTERCAPEDINE
             Materasso_Assorbente_R = 27
         End Enum
 

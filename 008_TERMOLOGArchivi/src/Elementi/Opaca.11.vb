@@ -62,7 +62,7 @@ Namespace Elementi
             ' named by the structure window (021): beams and pillars list their layers from the last one back
             Pilastro = 536870912
             Trave = 1073741824
-            ' used by 021 EstesoV5.8.vb, EstesoV5.9.vb (APE export); 2^31 and up need the Long base type
+            ' used by 021 EstesoV5.DispersioniAC.vb, EstesoV5.DispersioniANonC.vb (APE export); 2^31 and up need the Long base type
             Spnt_Cpt = 2147483648L
             C_PARETI_CON_INTERCAPEDINE = 4294967296L
             ' used by 021 CASACLIMA_PRO (structure types of the CasaClima sheet)

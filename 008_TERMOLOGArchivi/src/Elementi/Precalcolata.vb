@@ -226,7 +226,7 @@ Namespace Elementi
 			PORTA = 3
 			CASSONETTO = 4
 			SOFFITTO = 5
-			' used by 021 EstesoV5.8.vb, EstesoV5.9.vb (APE export)
+			' used by 021 EstesoV5.DispersioniAC.vb, EstesoV5.DispersioniANonC.vb (APE export)
 			Balcone = 6
 			Interna = 7
 			Spnt_Cpt = 8
