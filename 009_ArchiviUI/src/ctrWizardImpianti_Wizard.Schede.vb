@@ -11,7 +11,7 @@ Partial Public Class ctrWizardImpianti_Wizard
     ''' Must be set before New_Load. It decides PanelgAIa's visibility, and when True it always
     ''' skips step 1.
     ''' </summary>
-    ' perAPESmart: the property is written in full in ctrWizardImpianti_Wizard.3.vb
+    ' perAPESmart: the property is written in full in ctrWizardImpianti_Wizard.AvantiIndietro.vb
 
 #End Region
 #Region "Eventi TabControll"
