@@ -343,8 +343,8 @@ Public Class Sostituzione
     ''' thermal and photovoltaic in isSolareTermico and isSolareFotovoltaico.
     ''' </summary>
     Public Property SottoTipo() As E_SOTTOTIPO = E_SOTTOTIPO.NonAssegnato
-    ' used by 021 ctrDispersioni.24.vb: its bonus-fiscali list (Select Case on Tipo) shows as child nodes the measures
-    ' that install no product of their own, i.e. Tipo 0 (E_STRUTTURA): the structure replacements that ctrDispersioni.25
+    ' used by 021 ctrDispersioni.UsoElencoGenerico.vb: its bonus-fiscali list (Select Case on Tipo) shows as child nodes the measures
+    ' that install no product of their own, i.e. Tipo 0 (E_STRUTTURA): the structure replacements that ctrDispersioni.BonusFiscaliEnum
     ' creates and InterventiBonusFiscali edits.
     Public Enum E_TIPO_PRODOTTO
         nessuna = 0

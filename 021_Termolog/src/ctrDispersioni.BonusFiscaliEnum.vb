@@ -467,7 +467,7 @@ Partial Public Class ctrDispersioni
         E_STRUTTURA_TOTALEZONA = 6
         E_STRUTTURA_LEGENDA = 7
         E_INDEFINITO = 8
-        ' named by the table's range selection (ctrDispersioni.13)
+        ' named by the table's range selection (ctrDispersioni.TabellaFormatta)
         E_STRUTTURA_PRINCIPALE_SCOMPOSTA_IN_A_B = 9
     End Enum
 
