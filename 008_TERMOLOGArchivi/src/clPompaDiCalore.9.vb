@@ -354,7 +354,7 @@ Partial Public Class clPompaDiCalore
     Public Enum E_FluidoPompa
         x_aria = 0
         x_acqua = 1
-        ' used by 021 Elementi/Attestato.9.vb (ground source)
+        ' used by 021 Elementi/Attestato.EsportaXML.vb (ground source)
         Terra = 2
     End Enum
 

@@ -232,7 +232,7 @@ Partial Public Class clProgetto
         POST = 10
         POST_RENDIMENTO = 11
         POST_GENERATORE = 12
-        ' used by Elementi/Attestato.9.vb
+        ' used by Elementi/Attestato.EsportaXML.vb
         METODO_DLGS311_2006 = 13
         DAMMI_SOLO_ETAGLOBALESTAGIONALE = 14
         UNIEN_11300_2 = 15

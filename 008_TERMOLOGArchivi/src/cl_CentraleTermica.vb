@@ -15,7 +15,7 @@ Public Class cl_CentraleTermica
         NC = 6
         ' named by 021's UNI/TS 11300 calculation
         COGENERATORE = 7
-        ' used by 021 Elementi/Attestato.9.vb (cogeneration or district heating service)
+        ' used by 021 Elementi/Attestato.EsportaXML.vb (cogeneration or district heating service)
         CHP_o_TLR = 8
     End Enum
 

@@ -118,7 +118,7 @@ Public Class cl_SolareFotovoltaico
         Nuovo = 0
         Esistente = 1
         Conservato = 2
-        ' used by 021 Elementi/Attestato.5.vb
+        ' used by 021 Elementi/Attestato.StampaAPE.vb
         NonValutato = 3
         Rimosso = 4
     End Enum

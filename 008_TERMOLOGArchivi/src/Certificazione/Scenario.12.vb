@@ -187,7 +187,7 @@ Namespace Certificazione
             ' used by BonusFiscali/ctrWizard_BonusFiscali.vb
             DATI_STAGIONALE = 12
             FINESTRE = 13
-            ' used by Elementi/Attestato.9.vb
+            ' used by Elementi/Attestato.EsportaXML.vb
             MODIFICApotenzaFVFerrarese = 14
             modificaDelleCaratteristicheTermicheDegliInvolucri2 = 15
             ' used by Superbonus/ctrWizard_ConfrontaSuperbonus.vb

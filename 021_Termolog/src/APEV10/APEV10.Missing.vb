@@ -2,7 +2,7 @@ Imports System.Xml.Serialization
 
 Namespace APEV10
 ' The pieces of the national APE schema (v10) that the certificate's plant table, recommendations and cadastre
-' data fill (Attestato.10.vb, Attestato.vb): written plain, with the members those fillers set, typed like the
+' data fill (Attestato.Raccomandazioni.vb, Attestato.vb): written plain, with the members those fillers set, typed like the
 ' same xsd types of the v12 schema (APEV12).
 
 ''' <summary>One plant of the certificate's plant table.</summary>

@@ -2,7 +2,7 @@ Imports System.Xml.Serialization
 
 Namespace BonusFiscaliAPEV12
 ' The sections of the apeDetrazioni document (bonusFiscaliAPEV12.vb) that the file names but does not hold,
-' written plain: the plant row and the cadastre data with the members their fillers set (Attestato.9.vb,
+' written plain: the plant row and the cadastre data with the members their fillers set (Attestato.EsportaXML.vb,
 ' Attestato.vb), typed like the same xsd types of the v12 schema (APEV12); the sections no caller fills yet, bare.
 
 ''' <summary>One plant of the certificate's plant table.</summary>

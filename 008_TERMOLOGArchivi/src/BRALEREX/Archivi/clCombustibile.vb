@@ -44,7 +44,7 @@ Public Class clCombustibile
         ' named by 021 (SACE codes, diagnosis tree): a fuel of no category above; the ambient air of heat pumps
         Altro = 14
         Aria_ambiente = 15
-        ' used by 021 Elementi/Attestato.10.vb (no fuel)
+        ' used by 021 Elementi/Attestato.Raccomandazioni.vb (no fuel)
         ASSENTE = 16
     End Enum
 
