@@ -342,7 +342,7 @@ Partial Public Class clPompaDiCalore
         riscaldamentoIverno = 3
         ' named by part 024 (PDC)
         REVERSIBILE = 4
-        ' used by 021 SACECertificato2016.3.vb, EstesoV5.Generazione.vb
+        ' used by 021 SACECertificato2016.Generazione.vb, EstesoV5.Generazione.vb
         Solo_Climatizzazione = 5
         Solo_Sanitario = 6
         Cascata_Centralizzata_con_ACS_prioritaria = 7
