@@ -35,7 +35,7 @@ Public Class frmGeneratoriNew
         CANNA_FUMARIA = COMBUSTIONE
         CANNE_E_FUMARIE = COMBUSTIONE
         TERMICO = COMBUSTIONE
-        ' used by ctrLeZone_Centrali.12.vb
+        ' used by ctrLeZone_Centrali.MenuEventi.vb
         SCAMBIATORE = 10
     End Enum
     Private pTipoDiGeneratoreSelezionato As E_TIPO_GENERATORE = E_TIPO_GENERATORE.TUTTI
