@@ -199,7 +199,7 @@ Namespace Certificazione
             ' used by ctrConfrontaIntervento.InitForm.vb and ctrConfrontaIntervento.SchermatureChiusure.vb
             STRUTTURA = 20
             Interventi = 21
-            ' used by ctrConfronta_Scenario.2.vb
+            ' used by ctrConfronta_Scenario.NuovoEliminaDuplica.vb
             Componente_Edilizio = 22
             Chiusure_Oscuranti = 23
             Schermature_Mobili = 24
