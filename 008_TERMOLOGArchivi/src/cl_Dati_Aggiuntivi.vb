@@ -120,7 +120,7 @@ Imports System.Xml.Serialization
         <Description("Alluminio")> Alluminio
         <Description("Plastica")> Plastica
         <Description("Altro")> Altro
-        ' used by ctrUI.3.vb
+        ' used by ctrUI.InitForm.vb
         VETRO_METALLICO_SENZA_TAGLIO_TERMICO = 4
         LEGNO_O_PVC = 5
         LEGNO_METALLO = 6
@@ -131,7 +131,7 @@ Imports System.Xml.Serialization
         <Description("Doppio")> Doppio
         <Description("Triplo")> Triplo
         <Description("Altro")> Altro
-        ' used by ctrUI.3.vb
+        ' used by ctrUI.InitForm.vb
         PRIVO_DI_VETRO = 4
     End Enum
     Public Enum E_Ombreggiatura_APE_Legge90
@@ -143,7 +143,7 @@ Imports System.Xml.Serialization
         <Description("Avvolgibili PVC")> Avvolgibili_PVC
         <Description("Avvolgibili PVC coibentati")> Avvolgibili_PVC_coibentati
         <Description("Altro")> Altro
-        ' used by ctrUI.3.vb
+        ' used by ctrUI.InitForm.vb
         TENDE_ESTERNE_CON_INTERCAPEDINE_VENTILATA = 8
         TENDE_ESTERNE_NON_A_CONTATTO_CON_VETRO = 9
         TENDE_INTERNE = 10
