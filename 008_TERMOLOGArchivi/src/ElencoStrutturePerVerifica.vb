@@ -22,7 +22,7 @@ Public Class ElencoStrutturePerVerifica
     ''' project asks to show them.
     ''' </summary>
     Public StoCompilandoRelazioneIsolamento As Boolean = False
-    ' set by Relazione.5 before it prepares the verification for the insulation report; nothing in this build reads it
+    ' set by Relazione.ImpiantiFotovoltaici before it prepares the verification for the insulation report; nothing in this build reads it
     Public StoCalcolandoPerDemolizione As Boolean = False
 
     Public VerificaU_Strutture_Verticali_Opache As List(Of clElementoVerifica_U)
@@ -653,7 +653,7 @@ Public Class ElencoStrutturePerVerifica
     ''' call reads. Windows run before the averages, so closure scenarios are applied to cached
     ''' windows before Verifica_UMedia reads them.
     ''' </summary>
-    ' Relazione.5's call passes False; nothing in this build says what True would change, so both run the same steps
+    ' Relazione.ImpiantiFotovoltaici's call passes False; nothing in this build says what True would change, so both run the same steps
     Public Sub PreparaPerVerifica(ByVal opzione As Boolean)
         PreparaPerVerifica()
     End Sub

@@ -96,7 +96,7 @@ Public Class clGeneratoreBase_XML
         SCAMBIO_TERMICO_PER_USI_PRODUTTIVI = 24
         ' named by 021 (solar thermal panels, checked beside the generators)
         SOLARE_TERMICO = 25
-        ' used by 021 Elementi/Attestato.EsportaXML.vb, Attestato.AggiornaDati.vb, clStampaAsseverazione.15.vb
+        ' used by 021 Elementi/Attestato.EsportaXML.vb, Attestato.AggiornaDati.vb, clStampaAsseverazione.PortaleEneaUI.vb
         altro_Gas_Gasolio_Elettrico = 26
         UTA = 27
         SolareFV = 28

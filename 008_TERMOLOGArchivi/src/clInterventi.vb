@@ -36,7 +36,7 @@ Public Class clInterventi
     <XmlAttributeAttribute("i31")> Public Property Serramenti As Boolean
     <XmlAttributeAttribute("i32")> Public Property Serramenti_Costo As Single
     <XmlAttributeAttribute("i33")> Public Property AreaSerramenti As Single
-    ' used by 021 ctrTabConfronta.10: window replacements on the common transparent surface, flag and summed cost
+    ' used by 021 ctrTabConfronta.ApplicaScenario: window replacements on the common transparent surface, flag and summed cost
     <XmlAttributeAttribute("i36")> Public Property ModificaSerramentiSuSuperficieTrasparenteComune As Boolean
     <XmlAttributeAttribute("i37")> Public Property ModificaSerramentiSuSuperficieTrasparenteComune_Costo As Single
 

@@ -496,7 +496,7 @@ Public Class clProprietaProgetto
         SerraSolare = 82
         ' used by CASACLIMA_PRO/clCASACLIMA_PRO_Porte.vb
         STRUTTURA_GEOMETRICA = 83
-        ' used by clStampaAsseverazione.15.vb
+        ' used by clStampaAsseverazione.PortaleEneaUI.vb
         VENTILAZIONE_MECCANICA = 84
         GRUPPO_VETRO = 85
     End Enum

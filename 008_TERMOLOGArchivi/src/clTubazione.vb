@@ -36,7 +36,7 @@ Public Class clTubazione
 		CALCOLATA = 19
 	End Enum
 
-	' used by 021 Relazione.2: the position of OUT.U the report's pipe table prints for the supply pipe, the first
+	' used by 021 Relazione.FabbEnElTubazioni: the position of OUT.U the report's pipe table prints for the supply pipe, the first
 	' month's value, as Modello's pipe list prints OUT.U(0) in the same column
 	Public Enum E_Tipo
 		Mandata = 0

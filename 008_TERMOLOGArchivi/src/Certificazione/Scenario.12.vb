@@ -192,7 +192,7 @@ Namespace Certificazione
             modificaDelleCaratteristicheTermicheDegliInvolucri2 = 15
             ' used by Superbonus/ctrWizard_ConfrontaSuperbonus.vb
             GENERATORI = 16
-            ' used by clStampaInterventoSuperbonus.2.vb
+            ' used by clStampaInterventoSuperbonus.StampaScenario.vb
             interventiMultipli_7 = 17
             ristrutturazioneTotale_8 = 18
             sostPompaCaloreRisc_10 = 19

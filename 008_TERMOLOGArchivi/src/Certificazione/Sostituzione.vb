@@ -85,7 +85,7 @@ Public Class Sostituzione
         SOSTITUZIONE_VETRO_PACCHETTO_INTERNO = 32
         ' named by 021's scenario list (ctrTabConfrontaNew): an electric generator added to supply all the electricity
         GEN_AggiuntaGeneratoreElettricoADaTuttaLEnergiaElettrica = 33
-        ' used by 021 clStampaAsseverazione.15.vb, ctrConfrontaIntervento.InitForm.vb
+        ' used by 021 clStampaAsseverazione.PortaleEneaUI.vb, ctrConfrontaIntervento.InitForm.vb
         bollitorepompa = 34
         confermainvariato = 35
         SOSTITUZIONE_DI_UNA_COPERTURA_DI_SOTTOTETTI_NON_RISCALDATI = 36
@@ -131,7 +131,7 @@ Public Class Sostituzione
         SERRAMENTICM = 22
         SERRAMENTI_PERIMETRO = 23
         PARETI_PILASTRI = 24
-        ' used by 021 clStampaAsseverazione.15.vb
+        ' used by 021 clStampaAsseverazione.PortaleEneaUI.vb
         tetto = 25
         zanzariera = 26
     End Enum
@@ -376,7 +376,7 @@ Public Class Sostituzione
     Public Property IdDopo() As Long = -1
     Public Property SostituzioneDaDefinire() As Boolean
 
-    ' used by 021 FrmStampaAutomatica.12.vb, which collects the structures a structure measure leaves in place
+    ' used by 021 FrmStampaAutomatica.AllegatiRelazione.vb, which collects the structures a structure measure leaves in place
     ''' <summary>
     ''' What a structure measure does to the structure IdPrima, as the data of the measure tell it: IdDopo 0 removes
     ''' it with no replacement (ctrConfrontaIntervento's "elimina struttura"), any other IdDopo replaces it (a negative

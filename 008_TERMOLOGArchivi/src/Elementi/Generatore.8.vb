@@ -22,7 +22,7 @@ Namespace Elementi
             STELLE_2
             STELLE_3
             STELLE_4
-            ' used by 021 ctrGEN_Combustione.8.vb
+            ' used by 021 ctrGEN_Combustione.SelezionaDaArchivio.vb
             GenCombustione = 4
             GenMistoFotovoltaico = 5
             ModuliTecnologiciIntegrati = 6
@@ -96,7 +96,7 @@ Namespace Elementi
             ' members the CanneFumarie program (010) names
             FUNZIONAMENTO_AD_INTERMITTENZA
             ON_OFF
-            ' used by 021 ctrGEN_Combustione.8.vb
+            ' used by 021 ctrGEN_Combustione.SelezionaDaArchivio.vb
             aCondensazione = 6
             Statico = 7
         End Enum
@@ -190,7 +190,7 @@ Namespace Elementi
             a_giri_costanti = 4
             a_giri_variabili = 5
             modulante = 6
-            ' used by 021 ctrGEN_Combustione.8.vb
+            ' used by 021 ctrGEN_Combustione.SelezionaDaArchivio.vb
             BLuminoso = 7
             BNeriPre = 8
             BNeriBase = 9
@@ -223,7 +223,7 @@ Namespace Elementi
         Enum E_TIPO_STD_COND
             STANDARD
             CONDENSAZIONE
-            ' used by 021 ctrGEN_Combustione.8.vb
+            ' used by 021 ctrGEN_Combustione.SelezionaDaArchivio.vb
             Stagno = 2
         End Enum
         Enum E_UTILIZZO

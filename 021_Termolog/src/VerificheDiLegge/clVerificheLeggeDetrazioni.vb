@@ -42,7 +42,7 @@ Namespace VerificheDiLegge
     Public Property Piemonte_CoperturaUI As New List(Of clVerifica)
 
     ''' <summary>
-    ''' The deduction checks as the Superbonus report names them (used by clStampaInterventoSuperbonus.7.vb as the
+    ''' The deduction checks as the Superbonus report names them (used by clStampaInterventoSuperbonus.Verifiche.vb as the
     ''' index into clIstanzaDetrazioni.StatoVerifiche). Each member is the check registered under
     ''' BonusFiscali.VERIFICHE_DETRAZIONE whose state decides the report section.
     ''' </summary>

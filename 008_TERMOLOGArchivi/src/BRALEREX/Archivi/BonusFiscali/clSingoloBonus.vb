@@ -58,9 +58,9 @@ Namespace Global.TERMOLOG.Archivi.BonusFiscali
 			BONUS_CASA_STRUTTURE = 25
 			BONUS_CASA_VERDE = 26
 			BONUS_DL_GRANDI_RISCHI = 27
-			' used by clStampaAsseverazione.15.vb
+			' used by clStampaAsseverazione.PortaleEneaUI.vb
 			EcoSismaBonus = 28
-			' used by clStampaInterventoSuperbonus.2.vb
+			' used by clStampaInterventoSuperbonus.StampaScenario.vb
 			CONTO_TERMICO_15 = 29
 		End Enum
 

@@ -255,7 +255,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
       METALLO = 4
             ' named by part 024 (PDC)
             METALLO_TAGLIO_TERMICO = 5
-      ' used by 021 clStampaAsseverazione.15.vb
+      ' used by 021 clStampaAsseverazione.PortaleEneaUI.vb
       pvc_rinf_acciaio = 6
       altre = 7
     End Enum
@@ -320,7 +320,7 @@ Namespace Global.TERMOLOG.Archivi.Elementi
         VT_SL3_TT0603 = 9
         VT_SL4_TT063 = 10
         VT_SL5_TT0036 = 11
-      ' used by 021 clStampaAsseverazione.15.vb (vacuum glazing)
+      ' used by 021 clStampaAsseverazione.PortaleEneaUI.vb (vacuum glazing)
       vuoto_bassoemissivo = 12
       vuoto_normale = 13
     End Enum
