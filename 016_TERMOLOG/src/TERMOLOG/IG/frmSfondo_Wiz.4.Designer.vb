@@ -1,6 +1,0 @@
-Namespace TERMOLOG.IG
-Partial Class frmSfondo_Wiz
-    Inherits RensaTra.LogicalForm
-
-End Class
-End Namespace
