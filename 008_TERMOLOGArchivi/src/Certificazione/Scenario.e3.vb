@@ -1,4 +1,4 @@
-' The scenario's survey of the works before intervention, which Scenario.vb (out of the compile) held and Scenario.9.vb fills.
+' The scenario's survey of the works before intervention, which Scenario.vb (out of the compile) held and Scenario.ValutazioniDaAnteOperam.vb fills.
 Namespace Certificazione
     Partial Public Class Scenario
         Dim InfoInterventiAnteOperam As clInterventiAnteOperam

@@ -1,4 +1,4 @@
-' Backing fields of clZonaRiscaldata_11300's room collection and output properties (clZonaRiscaldata_11300.3.vb).
+' Backing fields of clZonaRiscaldata_11300's room collection and output properties (clZonaRiscaldata_11300.Output.vb).
 Namespace Edificio
     Partial Public Class clZonaRiscaldata_11300
         Private _collLocali As clCollezioneLocali_11300
