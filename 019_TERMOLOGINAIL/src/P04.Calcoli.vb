@@ -7,7 +7,7 @@ Imports TERMOLOG.Archivi.ArchivioGenerale
 Partial Public Class P04
     Inherits System.Windows.Forms.UserControl
 
-    'Private P04_buf_dVA_tm, P04_buf_dQTS, P04_buf_dQTCarico, P04_buf_dVA_VolVero, P04_buf_dDveroTS, P04_buf_dDveroTCarico, P04_buf_dVA_VolVA, P04_buf_dDminTS, P04_buf_dDminTCarico, P04_buf_dPgn As String ' repeat of P04.2.vb
+    'Private P04_buf_dVA_tm, P04_buf_dQTS, P04_buf_dQTCarico, P04_buf_dVA_VolVero, P04_buf_dDveroTS, P04_buf_dDveroTCarico, P04_buf_dVA_VolVA, P04_buf_dDminTS, P04_buf_dDminTCarico, P04_buf_dPgn As String ' repeat of P04.Inizializza.vb
 
     Public Sub recuperaDatiGeneratori()
         Dim sels As String = P04_Rif_Gen.Text

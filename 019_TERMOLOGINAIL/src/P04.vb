@@ -82,102 +82,102 @@ Partial Public Class P04
     ''' and Len(Nothing) returns 0, but calling a member such as .Length or .Trim on it throws
     ''' NullReferenceException.
     ''' </summary>
-    'Dim P04_buf_dVA_VolTot As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVA_tm As String ' repeat of P04.2.vb
-    'Dim P04_buf_dQTS As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVA_VolTot As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVA_tm As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dQTS As String ' repeat of P04.Inizializza.vb
 
 
-    'Dim P04_buf_dQTCarico As String ' repeat of P04.2.vb
-    'Dim P04_buf_dQScarico As String ' repeat of P04.2.vb
-    'Dim P04_buf_QScaricoVera As String ' repeat of P04.2.vb
+    'Dim P04_buf_dQTCarico As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dQScarico As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_QScaricoVera As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVCdgi As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVCPr As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVCdgi As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVCPr As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dP As String ' repeat of P04.2.vb
+    'Dim P04_buf_dP As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVCdsv As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVCPa As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVCdsv As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVCPa As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dPtvs As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPpercvs As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVCvs As String ' repeat of P04.2.vb
+    'Dim P04_buf_dPtvs As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPpercvs As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVCvs As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVtot As String ' repeat of P04.2.vb
-    'Dim P04_buf_dTm As String ' repeat of P04.2.vb
-    'Dim P04_selVaso_VC_d_buf As String ' repeat of P04.2.vb
-    'Dim P04_selTipoPre_VC_d_buf As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVolVaso As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVtot As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dTm As String ' repeat of P04.Inizializza.vb
+    'Dim P04_selVaso_VC_d_buf As String ' repeat of P04.Inizializza.vb
+    'Dim P04_selTipoPre_VC_d_buf As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVolVaso As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVQvsVera As String ' repeat of P04.2.vb
-    'Dim P04_buf_dK As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVQvsVera As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dK As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVA_VolVero As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVA_VolVero As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dDveroTsfogo As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDveroTS As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDveroTCarico As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDveroEsp As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDverovs As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVQtScar As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVcNval As String ' repeat of P04.2.vb
-    'Dim P04_buf_VSMarca As String ' repeat of P04.2.vb
-    'Dim P04_buf_VSModello As String ' repeat of P04.2.vb
-    'Dim P04_buf_VSMisura As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPtnomscar As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPtchius As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPlim As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPvera As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDveroScar As String ' repeat of P04.2.vb
+    'Dim P04_buf_dDveroTsfogo As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDveroTS As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDveroTCarico As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDveroEsp As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDverovs As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVQtScar As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVcNval As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_VSMarca As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_VSModello As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_VSMisura As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPtnomscar As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPtchius As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPlim As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPvera As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDveroScar As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dPressostato_Pvera As String ' repeat of P04.2.vb
-    'Dim P04_buf_dManPvera As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDminoutvs As String ' repeat of P04.2.vb
+    'Dim P04_buf_dPressostato_Pvera As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dManPvera As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDminoutvs As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVol As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVol As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVCP1 As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVCP2 As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVCP1 As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVCP2 As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_MarcaValvScarT As String ' repeat of P04.2.vb
-    'Dim P04_buf_ModelloValvScarT As String ' repeat of P04.2.vb
-    'Dim P04_buf_MarcaValvIntC As String ' repeat of P04.2.vb
-    'Dim P04_buf_ModelloValvIntC As String ' repeat of P04.2.vb
-    'Dim P04_buf_MisuraValvIntC As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPtvsmin As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPtvsmax As String ' repeat of P04.2.vb
+    'Dim P04_buf_MarcaValvScarT As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_ModelloValvScarT As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_MarcaValvIntC As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_ModelloValvIntC As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_MisuraValvIntC As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPtvsmin As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPtvsmax As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVQvs As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDminvs As String ' repeat of P04.2.vb
-    'Dim P04_buf_dAminEsp As String ' repeat of P04.2.vb
-    'Dim P04_buf_dAveraEsp As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDminScar As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPressostato_Pmax As String ' repeat of P04.2.vb
-    'Dim P04_buf_dManPmax As String ' repeat of P04.2.vb
-    'Dim P04_buf_Marca_Vaso_VC As String ' repeat of P04.2.vb
-    'Dim P04_buf_Modello_Vaso_VC As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVCPtargamin As String ' repeat of P04.2.vb
-    'Dim P04_buf_dVCPtarga As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVQvs As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDminvs As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dAminEsp As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dAveraEsp As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDminScar As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPressostato_Pmax As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dManPmax As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_Marca_Vaso_VC As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_Modello_Vaso_VC As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVCPtargamin As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dVCPtarga As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dDminEsp As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDveroEspV As String ' repeat of P04.2.vb
-    'Dim P04_buf_dRminEsp As String ' repeat of P04.2.vb
-    'Dim P04_buf_dRveroEsp As String ' repeat of P04.2.vb
+    'Dim P04_buf_dDminEsp As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDveroEspV As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dRminEsp As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dRveroEsp As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_QminScarico As String ' repeat of P04.2.vb
+    'Dim P04_buf_QminScarico As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dPpre As String ' repeat of P04.2.vb
+    'Dim P04_buf_dPpre As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVH2O As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVH2O As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVolGas As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVolGas As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dVA_VolVA As String ' repeat of P04.2.vb
+    'Dim P04_buf_dVA_VolVA As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_dDminTS As String ' repeat of P04.2.vb
-    'Dim P04_buf_dDminTCarico As String ' repeat of P04.2.vb
+    'Dim P04_buf_dDminTS As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dDminTCarico As String ' repeat of P04.Inizializza.vb
 
-    'Dim P04_buf_Ve As String ' repeat of P04.2.vb
-    'Dim P04_buf_dPgn As String ' repeat of P04.2.vb
+    'Dim P04_buf_Ve As String ' repeat of P04.Inizializza.vb
+    'Dim P04_buf_dPgn As String ' repeat of P04.Inizializza.vb
 
 End Class
