@@ -1,12 +1,12 @@
 Imports Xunit
 
-Public Class Issue56Tests
+Public Class CaricoIncendioClasseEscTests
 
-    ' The fire-load wizard: class III chosen in "Classe di rischio" and Enter pressed in that box keeps class III for the
-    ' results (the Enter character made the box forget its choice, which read as class I: δq2 0.8 instead of 1.2).
+    ' The fire-load wizard: class III chosen in "Classe di rischio" and Escape pressed in that box keeps class III for the
+    ' results (the Escape character made the box forget its choice, which read as class I: δq2 0.8 instead of 1.2).
     <Fact>
-    Public Sub CaricoIncendio_InvioNellaClasseLasciaLaScelta()
-        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_issue56_" & Guid.NewGuid().ToString("N"))).FullName
+    Public Sub CaricoIncendio_EscNellaClasseLasciaLaScelta()
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_issue48_" & Guid.NewGuid().ToString("N"))).FullName
         Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(prototipo))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "RelazioneAntx.sdf"), prototipo, True)
@@ -18,11 +18,11 @@ Public Class Issue56Tests
             wizard.New_Load()
             Dim classe = CType(wizard.Controls.Find("cmbClasse", True)(0), Antincendio.CompilaCombo)
             classe.SelectedValue = TERMOLOG.Archivi.Antincendio.CaricoIncendio.CLASSE_RISCHIO_AREE.III
-            ' the Enter key as the box gets it from the keyboard: key down, then its character
+            ' the Escape key as the box gets it from the keyboard: key down, then its character
             Dim casella = classe.Controls.Find("cmb", True)(0)
             Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            wndProc.Invoke(casella, {Message.Create(casella.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)})
-            wndProc.Invoke(casella, {Message.Create(casella.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
+            wndProc.Invoke(casella, {Message.Create(casella.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero)})
+            wndProc.Invoke(casella, {Message.Create(casella.Handle, &H102, New IntPtr(27), IntPtr.Zero)})
             Dim avanti = wizard.Controls.Cast(Of Control)().SelectMany(Function(c) c.Controls.OfType(Of Button)()).First(Function(b) b.Text = "Next >")
             For i = 1 To 3
                 avanti.PerformClick()

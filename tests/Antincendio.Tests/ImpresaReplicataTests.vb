@@ -1,6 +1,6 @@
 Imports Xunit
 
-Public Class Issue84EImpresaTests
+Public Class ImpresaReplicataTests
 
     ' The company typed once in the applicant's block and copied to the other forms with its "replica" button is
     ' stored in those forms too (the copy stayed in memory only, and the saved forms kept no company).

@@ -1,6 +1,6 @@
 Imports Xunit
 
-Public Class Issue48bTests
+Public Class NuovaPraticaSezioniTests
 
     ' A new case for activity 75 made after a case 74 in the same window (as Nuovo makes it) shows its own section list
     ' and no more the 74's page 1 (the pages' panel kept the former case's tree and page).

@@ -1,6 +1,6 @@
 Imports Xunit
 
-Public Class Issue84EPIN21Tests
+Public Class ModuloPIN21Tests
 
     ' The asseveration (PIN 2.1): a protocol number typed in the engineer's (progettista) block at the top is what the form keeps
     ' (the second protocol box, lower on the panel and left as loaded, overwrote it with the old value).

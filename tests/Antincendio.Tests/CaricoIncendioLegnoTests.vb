@@ -1,6 +1,6 @@
 Imports Xunit
 
-Public Class Issue84ELegnoTests
+Public Class CaricoIncendioLegnoTests
 
     ' The fire-load wizard's wood page: wooden structures ticked, with surface and type but no density chosen, is not
     ' accepted (it passed, and the wood's contribution to the fire load was reckoned with a density of 0).
