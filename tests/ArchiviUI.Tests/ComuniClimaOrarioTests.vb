@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 108 (set E): the municipality search and its monthly grid, the hourly climate panel and its CSV import,
 ' and the plant wizard's saved state.
-Public Class Issue108ETests
+Public Class ComuniClimaOrarioTests
 
     Private Const NP = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 

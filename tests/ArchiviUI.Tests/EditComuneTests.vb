@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ' Issue 65: the municipality editor's monthly climate (UcEditComune, as 028's "modifica comune" opens it).
-Public Class Issue65aTests
+Public Class EditComuneTests
 
     ' The monthly grid lies whole in its panel (58 px showed its header alone), and the temperatures typed into it are
     ' saved with the municipality and read back, with its region.

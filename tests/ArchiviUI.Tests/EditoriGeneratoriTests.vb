@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
 ' Issue 108 (set F): the generator editors' saves and the generators' tree.
-Public Class Issue108FTests
+Public Class EditoriGeneratoriTests
 
     ''' <summary>The shipped archive made as the program's own (Programma.Nome_db), with the given statements run on it.</summary>
     Private Shared Function Archivio(ParamArray altre As String()) As String

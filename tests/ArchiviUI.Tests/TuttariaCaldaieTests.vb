@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 110, set A: the all-air plant panel of the wizard, the boiler editor's save and the generators' window.
-Public Class Issue110ATests
+Public Class TuttariaCaldaieTests
 
     ''' <summary>The shipped archive as the program's own (Programma.Nome_db), which the panels and the editor read.</summary>
     Private Shared Function Archivio() As String

@@ -4,7 +4,7 @@ Imports Xunit
 Imports Terminale = ArchiviUI.clWizardImpianti_TerminaleDiGeneratore
 
 ' Issue 110 (set B): the plants the wizard builds when it ends (frmWizardImpianti_WizardCircuiti).
-Public Class Issue110BTests
+Public Class WizardImpiantiCircuitiTests
     Const NP = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 
     ''' <summary>The open project in a new temp folder with its report database (the shipped empty one, as a new report

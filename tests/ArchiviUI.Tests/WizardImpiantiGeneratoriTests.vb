@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 108 (set G): the plant wizard's generator panels, on the program's archive and a one-zone building.
-Public Class Issue108GTests
+Public Class WizardImpiantiGeneratoriTests
 
     ''' <summary>The shipped archive as the program's own, with the generators given as (model, fluid, system); returns their ids.</summary>
     Private Shared Function Archivio(ParamArray generatori As Tuple(Of String, Integer, Integer)()) As List(Of Integer)

@@ -5,7 +5,7 @@ Imports Xunit
 Imports Terminale = ArchiviUI.clWizardImpianti_TerminaleDiGeneratore
 
 ' Issue 108, set H: the plant wizard's page of zone connections and terminals, and the solar thermal page.
-Public Class Issue108HTests
+Public Class WizardImpiantiZoneTests
     Const NP = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 
     ''' <summary>The open project: one building of as many units as given, one zone each ("z1", "z2" ...).</summary>
