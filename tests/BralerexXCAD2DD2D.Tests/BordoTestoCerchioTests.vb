@@ -1,7 +1,7 @@
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports Xunit
 
-Public Class Issue100CTests
+Public Class BordoTestoCerchioTests
     Private Shared Function PaintShape(s As Shape) As Bitmap
         Dim bmp As New Bitmap(300, 300)
         Using g = Graphics.FromImage(bmp)

@@ -3,7 +3,7 @@ Imports Bralerex.XCAD2D.D2D.Designer
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports Xunit
 
-Public Class Issue100ETests
+Public Class CentraDisegnoTests
     <Fact>
     Public Sub CentresTheDrawingWithItsBackgroundImage()
         Dim bmpFile = IO.Path.Combine(IO.Path.GetTempPath(), "sfondo100E.png")

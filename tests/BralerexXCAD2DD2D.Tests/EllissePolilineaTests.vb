@@ -3,7 +3,7 @@ Imports Bralerex.XCAD2D.D2D.Designer
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports Xunit
 
-Public Class Issue100BTests
+Public Class EllissePolilineaTests
 
     <Fact>
     Public Sub AnEllipseOfMoreThan360PointsIsBuilt()

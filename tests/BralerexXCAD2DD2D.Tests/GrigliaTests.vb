@@ -1,7 +1,7 @@
 Imports Bralerex.XCAD2D.D2D.Designer
 Imports Xunit
 
-Public Class Issue100ATests
+Public Class GrigliaTests
     <Fact>
     Public Sub GridLinesReachTheBottomWithTheGridOriginAbove()
         Using f As New Form With {.Size = New Size(500, 400)}

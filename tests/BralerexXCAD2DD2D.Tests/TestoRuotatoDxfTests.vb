@@ -2,7 +2,7 @@ Imports Bralerex.XCAD2D.D2D.Designer
 Imports Bralerex.XCAD2D.D2D.Entities
 Imports Xunit
 
-Public Class Issue100DTests
+Public Class TestoRuotatoDxfTests
     <Fact>
     Public Sub RotatedTwoLineTextExportsToDxfAroundItsAnchor()
         Using f As New Form With {.Size = New Size(500, 400)}
