@@ -8,7 +8,7 @@ Imports Xunit
 
 ' Issue 110 (set C): the flue pipe's elliptical section and its losses dialog, the losses grid's sum, and the main
 ' window's open and save of a project file.
-Public Class Issue110CTests
+Public Class CanaleFumoPerditeTests
 
     Private Const NP = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

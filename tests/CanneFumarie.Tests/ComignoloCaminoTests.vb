@@ -7,7 +7,7 @@ Imports TERMOLOG.CanneFumarie
 Imports Xunit
 
 ' Issue 110 (set D): the chimney-pot and chimney panes.
-Public Class Issue110DTests
+Public Class ComignoloCaminoTests
 
     Private Const NP = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
