@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 110 (set E): formulas of the take-off wizard, the user quantity in the take-off panel and a saved
 ' bill of quantities that can no longer be read.
-Public Class Issue110ETests
+Public Class ComputoFormuleTests
 
     Public Sub New()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
