@@ -11,7 +11,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' A building of two flats with heat meters: the last flat's meter code can be edited (the grid has no totals row,
     ' yet its last row was refused as if it were one).
     <Fact>
-    Public Sub Issue110H_Edificio_CodiceContatoreDellUltimoAppartamento()
+    Public Sub Edificio_CodiceContatoreDellUltimoAppartamento()
         Dim condo As New Condominio With {.Nome = "Contatori"}
         condo.Contabilizzazione.DatiGenerali.ServizioH = True
         Dim edi As New Edificio With {.Nome = "Edificio 1"}
@@ -36,7 +36,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' A heating generator whose output in the split table is typed as text: the save is refused and the stored output
     ' stays (it was kept silently while the save reported success).
     <Fact>
-    Public Sub Issue110H_Generatore_ValoreNonNumericoRifiutato()
+    Public Sub Generatore_ValoreNonNumericoRifiutato()
         Dim condo As New Condominio With {.Nome = "Generatore"}
         condo.Contabilizzazione.DatiGenerali.ServizioH = True
         Dim gen As New Generatore With {.Nome = "Caldaia", .ServizioH = True, .KAuto = True, .Q_gn_cli = 1000}
@@ -57,7 +57,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' A riser's pipe coefficient edited in its panel: the panel counts as changed and the save stores it on the riser
     ' (the box was shown but never written back).
     <Fact>
-    Public Sub Issue110H_Colonna_CoefficienteDelTuboRegistrato()
+    Public Sub Colonna_CoefficienteDelTuboRegistrato()
         Dim edi As New Edificio With {.Nome = "Edificio 1"}
         Dim distr As New Distribuzione With {.Nome = "Anello"}
         Dim mont As New Montante With {.Nome = "Colonna 1", .L = 12, .CsiTubo = 1}
@@ -80,7 +80,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' A distribution of two risers of one floor each: the first riser's floor height, edited in the floors' grid before
     ' the second riser is chosen, is saved (the grid was refilled from the model and the edit lost).
     <Fact>
-    Public Sub Issue110H_Distribuzione_PianiModificatiPrimaDiCambiareColonna()
+    Public Sub Distribuzione_PianiModificatiPrimaDiCambiareColonna()
         Dim edi As New Edificio With {.Nome = "Edificio 1"}
         Dim distr As New Distribuzione With {.Nome = "Anello", .DeltaPDisp = 1000}
         For Each n In {"Colonna 1", "Colonna 2"}

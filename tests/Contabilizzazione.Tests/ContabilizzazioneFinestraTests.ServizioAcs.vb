@@ -8,7 +8,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' Heating shared by the terminals' power, hot water switched on after a first visit of the building panel: at the
     ' next visit the upper grid shows the hot-water column, and the thousandths grid the flats' heating thousandths.
     <Fact>
-    Public Sub Issue65_Edificio_ServizioAccesoEMillesimiPotenza()
+    Public Sub Edificio_ServizioAccesoEMillesimiPotenza()
         Dim condo As New Condominio With {.Nome = "Potenza terminali"}
         condo.Contabilizzazione.DatiGenerali.ServizioH = True
         condo.Contabilizzazione.DatiGenerali.Criterio_ServizioH = RipartizioneSpese_DatiGenerali.E_CRITERI_RIPARTIZIONE_SPESE.MILLESIMI_POTENZA

@@ -27,7 +27,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' Two fuels with the same name and unit (Spese gestionali): each keeps its own row of the heating table with its own
     ' delivered energy (the second one was added to the first one's key and vanished).
     <Fact>
-    Public Sub Issue110G_SpeseGestionali_DueVettoriOmonimiHannoCiascunoLaSuaRiga()
+    Public Sub SpeseGestionali_DueVettoriOmonimiHannoCiascunoLaSuaRiga()
         Dim condo As New Condominio With {.Nome = "Vettori"}
         condo.Contabilizzazione.DatiGenerali.ServizioH = True
         condo.Contabilizzazione.VettoriEnergetici.Add(New VettoreEnergetico With {.Nome = "Metano", .ConsumoH = 100, .Qve_cli = 1000})
@@ -43,7 +43,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' Season, a unit with a heat meter (Spese > a season > the unit): a cleared reading is refused with a message,
     ' the stored reading stays (it was saved as zero and Registra went on as if all was well).
     <Fact>
-    Public Sub Issue110G_StagioneUI_LetturaCancellataNonDiventaZero()
+    Public Sub StagioneUI_LetturaCancellataNonDiventaZero()
         Dim ui As New Appartamento With {.Nome = "Interno 1", .TipoContabilizzazioneH = Appartamento.E_TIPO_CONTABILIZZAZIONE_H.CONTATORE_CALORE}
         ui.LetturaContatoreH.L1 = 1200
         ui.LetturaContatoreH.L2 = 1350
@@ -66,7 +66,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' Season's heat generators (Spese > a season > Centrale termica): a reading that is not a number leaves its row's
     ' consumption empty; it showed the consumption computed with the row above's final reading.
     <Fact>
-    Public Sub Issue110G_StagioneGeneratori_LetturaNonNumericaNonPrendeLaRigaPrecedente()
+    Public Sub StagioneGeneratori_LetturaNonNumericaNonPrendeLaRigaPrecedente()
         Dim sta As New Stagione With {.Nome = "Stagione 2025-2026"}
         For Each l In {(100.0, 300.0), (10.0, 40.0)}
             Dim gen As New Generatore With {.Nome = "Caldaia", .TipoContabilizzazione = Generatore.E_TIPO_CONTABILIZZAZIONE.CONTATORE_CALORE_CONSOLARETERMICO}
@@ -90,7 +90,7 @@ Partial Public Class ContabilizzazioneFinestraTests
     ' All the units' readings of a season (Spese > a season > a building), the first building without units: a reading
     ' that is not a number is refused with a message and the panel stays modified; once corrected it is saved.
     <Fact>
-    Public Sub Issue110G_StagioneTutteUI_LetturaNonNumericaNonVieneDataPerSalvata()
+    Public Sub StagioneTutteUI_LetturaNonNumericaNonVieneDataPerSalvata()
         Dim condo As New Condominio With {.Nome = "Letture"}
         condo.Contabilizzazione.DatiGenerali.ServizioH = True
         condo.Edifici.Add(New Edificio With {.Nome = "Box"})

@@ -4,7 +4,7 @@ Imports Xunit
 
 ' Issue 112 (set A): the season chooser with nothing to choose, and the simple wizard's UNI EN 442 radiators
 ' without a radiator model.
-Public Class Issue112ATests
+Public Class SelezionaStagioneWizardTests
 
     ' The windows read the archive in the user's folder, where the program's setup puts it.
     Shared Sub New()

@@ -6,7 +6,7 @@ Imports Xunit
 
 ' Issue 110 (set F): the coefficient of prospetto 101, the spreadsheet import's columns, the season's
 ' energy carriers (unit cost, readings that are not numbers) and a project file cut short.
-Public Class Issue110FTests
+Public Class StagioneVettoriImportaTests
 
     ''' <summary>Closes each message box as it opens.</summary>
     Private Shared Function ChiudiMessaggi() As Timer
