@@ -1,7 +1,7 @@
 Imports Xunit
 
 ' Issue 84: wrong results of the hourly engine that a user sees.
-Public Class Issue84AClimateTests
+Public Class ClimaCsvTests
     Private ReadOnly cartella As String = IO.Path.Combine(IO.Path.GetTempPath(), "ENISODIS52016_84AC_" & Guid.NewGuid.ToString("N"))
 
     ' The example CSV of a climate that starts on 1 January holds January: only a leading

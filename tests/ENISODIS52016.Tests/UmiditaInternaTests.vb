@@ -1,7 +1,7 @@
 Imports Xunit
 
 ' Issue 84: wrong results of the hourly engine that a user sees.
-Public Class Issue84ATests
+Public Class UmiditaInternaTests
     Private ReadOnly cartella As String = IO.Path.Combine(IO.Path.GetTempPath(), "ENISODIS52016_84A_" & Guid.NewGuid.ToString("N"))
 
     ' The internal moisture source (kg/s) acts for the whole hour: with no ventilation the zone's
