@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-Public Class Issue112ETests
+Public Class EsportazioneElementiTests
 
     ' A wall drawn with its own heights (H1 at the start, H2 at the end) is exported, its top clipped along the
     ' slope.
