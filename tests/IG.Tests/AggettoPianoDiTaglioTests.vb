@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-Public Class Issue114DTests
+Public Class AggettoPianoDiTaglioTests
 
     Private Shared Function Ctl(Of T As Control)(f As Form, nome As String) As T
         Return DirectCast(f.Controls.Find(nome, True).Single(), T)

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi.ElementiGrafici
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-Public Class Issue112FTests
+Public Class ComandiMuroTests
 
     ' The rotate command with one click opens the angle dialog; the rotation has already cut the selected
     ' wall from the level, so Cancel brings it back where it was (before, the wall was gone).

@@ -2,7 +2,7 @@ Imports System.Data.SqlServerCe
 Imports TERMOLOG.IG
 Imports Xunit
 
-Public Class Issue112GTests
+Public Class ImportaGbXMLTests
 
     ' Importing a gbXML file whose material gives its density in g/cm³ and its R-value for a 20 cm
     ' layer: the archive's material has the density in kg/m³ and the conductivity of that layer

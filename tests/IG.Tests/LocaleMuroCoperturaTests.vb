@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-Public Class Issue112HTests
+Public Class LocaleMuroCoperturaTests
 
     ' A U-shaped room (6 x 4 m less the 2 x 3 m notch, 18 m²) divided along y = 2 across both arms: the line
     ' leaves three pieces, the bottom and the two arms, and the three rooms keep the whole 18 m².

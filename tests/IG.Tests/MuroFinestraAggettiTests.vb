@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-Public Class Issue114BTests
+Public Class MuroFinestraAggettiTests
 
     ' Bring to front on the level's first element, a wall whose child sits right after it: the wall goes
     ' to the end, then its child after it.

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-Public Class Issue114CTests
+Public Class PannelliRadiantiTests
 
     Private Shared Function Chiama(o As Object, nome As String, ParamArray args() As Object) As Object
         Return o.GetType.GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(o, args)

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-Public Class Issue114ATests
+Public Class TubiOmbreggiamentoTests
 
     ' Three selected pipes in a row, the far one listed before the middle one: joining them leaves one
     ' pipe from the first start to the far end (before, the far pipe stayed apart).
