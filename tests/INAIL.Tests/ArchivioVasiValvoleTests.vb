@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-Public Class Issue69bTests
+Public Class ArchivioVasiValvoleTests
 
     ' The shipped archive's vessel and valve, read as the group page's pickers read them (P04's scegliVaso and
     ' scegliValvola): each keeps its maker, the vessel its 80 l and the valve its 650 kg/h of discharge.

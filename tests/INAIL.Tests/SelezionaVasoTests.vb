@@ -1,7 +1,7 @@
 Imports TERMOLOG.INAIL
 Imports Xunit
 
-Public Class Issue65Tests
+Public Class SelezionaVasoTests
 
     ' The group page's vessel picker (helperInail.SelezionaVaso): its window shows the search tree whole, with room for
     ' the archive's vessels; a type opened and its first vessel picked, Seleziona gives back that vessel's id.

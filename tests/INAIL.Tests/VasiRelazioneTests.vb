@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.INAIL
 Imports Xunit
 
-Public Class Issue116ATests
+Public Class VasiRelazioneTests
 
     ' The pressure vessels page reads the values as the pages store them, with a point (P04.3 and P05 Registra):
     ' 1.5 bar × 100 l = 150 is category I and 2.5 bar × 100 l = 250 is II (the Italian CDbl read 15 and 25: III).

@@ -1,7 +1,7 @@
 Imports TERMOLOG.INAIL
 Imports Xunit
 
-Public Class Issue56Tests
+Public Class VasoChiusoTests
 
     ' The group page's closed vessel (P04) calculated once (1000 l, valve at 3 bar), then the page edited to 600 l and
     ' 5 bar: the window opened again starts from the page's values (80 °C, 1.5 bar: V = 16.836 / (1 - 2.5/6) = 28.9 l),
