@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Impianti
 Imports Xunit
 
-Public Class Issue114ETests
+Public Class ArchivioCurvePannelliTests
 
     ' A bend of the archive with a loss coefficient of 0.75, opened in its editor and saved unchanged, keeps 0.75.
     <Fact>

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Impianti
 Imports Xunit
 
-Public Class Issue49Tests
+Public Class ProprietaGeneraliTests
 
     ' The plant's general properties (the panel the plant window shows when nothing is selected): with one generator
     ' drawn, the supply temperature and ΔT typed there reach that generator.

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Impianti
 Imports Xunit
 
-Public Class Issue114GTests
+Public Class RadiatoriDispersioniLocaliTests
 
     Private Shared ReadOnly flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 

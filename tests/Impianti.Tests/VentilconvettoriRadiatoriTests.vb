@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Impianti
 Imports Xunit
 
-Public Class Issue114FTests
+Public Class VentilconvettoriRadiatoriTests
 
     ' The fan-coil list: three units share a room's load as 33.4 %, 33.3 % and 33.3 %, which make 100 %.
     <Fact>
