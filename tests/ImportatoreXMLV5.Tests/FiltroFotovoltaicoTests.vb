@@ -2,7 +2,7 @@ Imports System.IO
 Imports ImportatoreXMLV5
 Imports Xunit
 
-Public Class Issue114ETests
+Public Class FiltroFotovoltaicoTests
 
     ' An all-zero date, the value the filter replaces, becomes the earliest date DateTime holds.
     <Fact> Sub Filtro_sostituisce_la_data_tutta_zeri()
