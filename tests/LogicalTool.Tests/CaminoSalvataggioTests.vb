@@ -1,7 +1,7 @@
 Imports LogicalTool.Camino
 Imports Xunit
 
-Public Class Issue116ATests
+Public Class CaminoSalvataggioTests
 
     ' A saved chimney calculation shown on the Calcolo page (New_Load) keeps every saved value: the first field
     ' assigned no longer writes the page's other, not yet loaded, fields over the saved ones.
