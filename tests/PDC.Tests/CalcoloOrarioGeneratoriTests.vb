@@ -2,7 +2,7 @@ Imports PDC.ProgettoPDC
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-Public Class Issue96BTests
+Public Class CalcoloOrarioGeneratoriTests
 
     ' Two rooms heated all day through the hourly calculation (as PDCTests' two-room case): the project's hourly need is
     ' the sum of its rooms'.

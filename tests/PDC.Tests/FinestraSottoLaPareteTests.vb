@@ -1,7 +1,7 @@
 Imports PDC.ProgettoPDC
 Imports Xunit
 
-Public Class Issue45bTests
+Public Class FinestraSottoLaPareteTests
 
     ' In the envelope grid a wall is taken from the structures list under the room and its L and H are typed (its area
     ' becomes the formula of its row); a window taken under it is indented under the wall, so Registra deducts the

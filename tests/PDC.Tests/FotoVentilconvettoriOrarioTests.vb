@@ -1,7 +1,7 @@
 Imports PDC.ProgettoPDC
 Imports Xunit
 
-Public Class Issue96CTests
+Public Class FotoVentilconvettoriOrarioTests
 
     ' A picture picked from the project's photo folder itself is added again: the file stays there.
     <Fact>

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-Public Class Issue53Tests
+Public Class GrigliaDispersioniTests
 
     ' A new project's envelope grid in a window, with the structures list's choice as it hands it on (the grid's current
     ' row where it goes) and a click on one of the row buttons.
@@ -42,7 +42,7 @@ Public Class Issue53Tests
     <Fact>
     Public Sub FinestraNonDigitabileEDuplicatoConIlSuoMargine()
         Using f As New Form With {.Width = 1400, .Height = 700}
-            Dim griglia = Issue53Tests.Griglia(f)
+            Dim griglia = GrigliaDispersioniTests.Griglia(f)
             Dim foglio = DirectCast(griglia.Controls.Find("foglio", True).Single(), Syncfusion.Windows.Forms.Grid.GridControl)
             Dim vista As DataGridView = foglio
             Scegli(griglia, 1, "Parete", "Muratura", 0, 0)
@@ -72,7 +72,7 @@ Public Class Issue53Tests
     <Fact>
     Public Sub PulsantiAccantoAllaRigaCliccata()
         Using f As New Form With {.Width = 1400, .Height = 700}
-            Dim griglia = Issue53Tests.Griglia(f)
+            Dim griglia = GrigliaDispersioniTests.Griglia(f)
             Dim foglio = DirectCast(griglia.Controls.Find("foglio", True).Single(), Syncfusion.Windows.Forms.Grid.GridControl)
             Dim vista As DataGridView = foglio
             For i = 1 To 8

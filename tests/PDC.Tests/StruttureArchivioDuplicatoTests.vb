@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-Public Class Issue96DTests
+Public Class StruttureArchivioDuplicatoTests
 
     ' The project's walls in the structures grid, shown in a window.
     Private Shared Function Griglia(f As Form, ParamArray nomi() As String) As ctrStrutture

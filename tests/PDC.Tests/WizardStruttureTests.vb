@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-Public Class Issue46Tests
+Public Class WizardStruttureTests
 
     ' A new project (frmMAIN's IO_Nuovo) whose structures wizard makes a wall (CV.28), a floor (COI.14) and a window
     ' (SER.07, 120x140): the wall and the floor are saved in the report database with their layers, which point at the
