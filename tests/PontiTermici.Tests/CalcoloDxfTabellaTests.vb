@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.PontiTermici
 
 ' Issue 96, set E: the triangle count the calculation stores, the condition layers of the drawing's DXF export, and a
 ' pasted coordinate table with its header row.
-Public Class Issue96ETests
+Public Class CalcoloDxfTabellaTests
 
     ' the archive in the user's folder (the drawing's materials list reads it); a UI timer closes the messages shown
     Private Shared Function ChiudiMessaggi() As Timer

@@ -3,7 +3,7 @@ Imports PONTITERMICI
 Imports devDept.Geometry
 
 ' Issue 96 (set F): the quadratic heat element, the inclined cut and the move dialog.
-Public Class Issue96FTests
+Public Class ElementoQuadraticoTaglioTests
 
     ' FEM: the six-node heat element on the unit right triangle (k = 2): a uniform temperature gives no heat flow and
     ' T = x gives the energy k·A = 1

@@ -2,7 +2,7 @@ Imports Xunit
 Imports PONTITERMICI
 
 ' Issue 54: the wall-with-pillar wizard finished before its conditions page, and with its pillar insulated.
-Public Class Issue54Tests
+Public Class WizardParetePilastroTests
 
     ' the bridge's FEM calculation, past the licence check as frmMain's Calcolo tab runs it, within the wait
     Private Shared Function Psi(ponte As TERMOLOG.Archivi.PontiTermici.PonteTermicoFEM) As Double
