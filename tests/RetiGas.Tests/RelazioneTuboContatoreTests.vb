@@ -4,7 +4,7 @@ Imports TERMOLOG.RetiGas
 Imports Xunit
 
 ' The gas-network jobs that issue 96's set G mended, as a user meets them.
-Public Class Issue96GTests
+Public Class RelazioneTuboContatoreTests
     Shared Sub New()
         ' the archive and the templates, as the main tests' start steps put them in the user's folder
         Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(RetiGasTests).TypeHandle)
