@@ -2,7 +2,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 98, set D: the panel archive picked from, and the sun chart's zoom to extents.
-Public Class Issue98DTests
+Public Class ArchivioPannelliZoomTests
 
     ' The solar panels' archive opened to pick a panel (the thermal window's archive button opens it so): a panel of the
     ' archive selected and OK pressed gives the caller that panel and an OK (OK only closed the window, so the caller

@@ -2,7 +2,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 96, set H: the grid of the appliances in use in a month (ctrConsumoDettagliato).
-Public Class Issue96HTests
+Public Class ConsumoDettagliatoTests
 
     Private Shared Function campo(f As Object, nome As String) As Object
         Return f.GetType().GetProperty(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)

@@ -2,7 +2,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 65: the hot-water needs dialog (Pannello > Fabbisogni) of the thermal window.
-Public Class Issue65aTests
+Public Class FabbisogniAcsTests
 
     ' The dialog opens (its table of temperatures and efficiencies had no column count, and Mono's layout threw in its
     ' constructor): 120 m2 of apartments in the 50-200 m2 band typed in and confirmed give the monthly table, with the

@@ -2,7 +2,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 69, item 1: a non-residential need in the hot-water needs dialog (Pannello > Fabbisogni) of the thermal window.
-Public Class Issue69aTests
+Public Class FabbisogniNonResidenzialiTests
 
     ' E.2, "Nuova attività", then the activity cell is clicked where the code puts the activity column (what the grid's
     ' width leaves beside the 200 + 50 px of the other two) and "Centri benessere" picked from the list it drops down

@@ -4,7 +4,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 98, set A: the photovoltaic window's panels, its bills and a day's electrical loads.
-Public Class Issue98ATests
+Public Class FotovoltaicoPannelliBolletteTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

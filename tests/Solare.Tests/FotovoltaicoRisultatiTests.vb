@@ -2,7 +2,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 98, set C: the photovoltaic results page, and the self-consumption exchange page.
-Public Class Issue98CTests
+Public Class FotovoltaicoRisultatiTests
 
     Private Const NP = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 

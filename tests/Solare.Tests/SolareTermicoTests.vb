@@ -2,7 +2,7 @@ Imports TERMOLOG.Solare
 Imports Xunit
 
 ' Issue 98, set B: the solar thermal window, its project data and its saving.
-Public Class Issue98BTests
+Public Class SolareTermicoTests
 
     Private Shared Function campo(f As Object, nome As String) As Object
         Return f.GetType().GetProperty(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
