@@ -6,7 +6,7 @@ Imports Xunit
 ' Issue 112 (set D): the main window's drawing commands out of the 3D view, a project file that
 ' cannot be read, the archive reconciliation of windows and the costs and areas of the
 ' interventions.
-Public Class Issue112DTests
+Public Class FinestraPrincipaleTests
 
     Private Const Tutti As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
 

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports TERMOLOG.Archivi.ElementiGrafici
 
-Public Class Issue112CTests
+Public Class InterventiTests
 
     ' A panel's control by its designer name.
     Private Shared Function Controllo(Of T As Control)(c As Control, nome As String) As T

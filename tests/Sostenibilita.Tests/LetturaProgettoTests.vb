@@ -1,7 +1,7 @@
 Imports SOSTENIBILITA.Archivio
 Imports Xunit
 
-Public Class Issue96ITests
+Public Class LetturaProgettoTests
 
     ' A chapter of the photo report whose permission is not a number: reading it stops with an error that reaches
     ' the caller (it was skipped and the chapter came back as if whole).

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-Public Class Issue112BTests
+Public Class ProgettoScenariTests
 
     ' A project whose costs and lighting hours have decimals is saved and reopened in the Italian culture: the values
     ' come back as saved (they were read ten times too large, the saved "195.5" taken as 1955).
