@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 104 (set G): the Swiss and Lombardy thermal bridge abacuses, the orientation of a due-south wall and a
 ' window's thickness after a hit test.
-Public Class Issue104GTests
+Public Class AbachiPontiTermiciTests
 
     ' Swiss abacus 1.2 A2 (uninsulated eave, ventilated facade): U roof 0,15 and U wall 0,30 read 0,40 from the table.
     <Fact> Sub Gronda_A2_legge_il_valore_della_tabella()

@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 104 (set D): the impact noise rating from a spectrum, a light double wall's formula, an
 ' acoustic row saved beside another type's row, and a thermostatic valve's presetting curve.
-Public Class Issue104DTests
+Public Class AcusticaValvoleTests
 
     ' Sixteen third-octave bands at 60 dB: the impact reference curve rises until the excess of
     ' the spectrum over it is at most 32 dB (30 dB at +6), so Ln,w is 60 + 6.

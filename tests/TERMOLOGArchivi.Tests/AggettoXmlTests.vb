@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
 ' Issue 84: an overhang saved to XML and read back keeps its id, its description and its type.
-Public Class Issue84hAggettoTests
+Public Class AggettoXmlTests
 
     <Fact> Sub Aggetto_riletto_tiene_id_descrizione_e_tipo()
         Dim a As New clAggetto With {.Id = 7, .descrizione = "Balcone 1", .tipoAggetto = clAggetto.e_TIPOAGGETTO.AGGETTO_ORIZZONTALE,

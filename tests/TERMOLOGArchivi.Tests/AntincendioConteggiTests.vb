@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-Public Class Issue84AntincendioConteggiTests
+Public Class AntincendioConteggiTests
 
     ' Section 74 3.1.1 with the units on the roof: place, wall openings and extra measures are all
     ' its fields, so once they are answered the section is complete (3 of 3), not above 100%.

@@ -8,7 +8,7 @@ Imports Xunit
 ' Issue 108 (set D): people gains by the temperature table, a typed storage loss coefficient, a
 ' cogenerator's storage link and its save with normalised curves, phrases without a code, a
 ' window's profiles when another list is loaded and a one-section schedule template.
-Public Class Issue108DTests
+Public Class ApportiPersoneCogeneratoreTests
 
     Private Shared Function Trova(c As Control, nome As String) As Object
         Return c.Controls.Find(nome, True)(0)

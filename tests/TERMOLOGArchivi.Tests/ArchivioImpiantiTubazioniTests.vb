@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 106 (set F): plant archive lists, pipe sections copied and exported, cooling branches and
 ' their terminals, a renovation's date, emitters cleaned from a zone's branch file.
-Public Class Issue106FTests
+Public Class ArchivioImpiantiTubazioniTests
 
     ' A renovation's date comes back to the tick once saved and read again.
     <Fact> Sub Data_dell_intervento_riletta_al_tick()

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 84: the copy of a lift.
-Public Class Issue84GAscensoreTests
+Public Class AscensoreCopiaTests
 
     ' The copy of a lift keeps its data.
     <Fact> Sub Copia_dell_ascensore_ne_conserva_i_dati()

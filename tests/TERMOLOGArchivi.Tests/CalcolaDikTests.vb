@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 84: with no resistance passed, CalcolaDik takes the element's layer resistance as 1/U less the two surface
 ' resistances (U 0,5 with the default coefficients: 2 - 1/8 - 1/23 ≈ 1,8315), not the whole 1/U.
-Public Class Issue84hStrutturaTests
+Public Class CalcolaDikTests
 
     <Fact> Sub CalcolaDik_senza_Rc_toglie_le_resistenze_superficiali()
         Dim s As New clEN_ISO_DIS_52016_Structure With {.Ueli_inp = 0.5}

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi.CanneFumarie
 Imports Xunit
 
 ' Issue 102, set B: flue fitting coefficients, the copy of a flue project, the year calendar of the schedules.
-Public Class Issue102BTests
+Public Class CanneFumarieCalendarioTests
 
     ' A 45° branch loses less than a 90° one.
     <Fact> Sub Innesto_a_45_perde_meno_di_quello_a_90()

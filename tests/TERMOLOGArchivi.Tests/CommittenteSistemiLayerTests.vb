@@ -6,7 +6,7 @@ Imports Xunit
 
 ' Issue 104 (set A): a client's company data and picture through a saved building, plant systems
 ' and layers saved and read back, and a room outline that starts in the middle of a side.
-Public Class Issue104ATests
+Public Class CommittenteSistemiLayerTests
 
     Private Shared Function EdificioRiletto(e As Edificio.Edificio) As Edificio.Edificio
         Dim d = Path.Combine(Path.GetTempPath(), "i104a_" & Guid.NewGuid().ToString("N"))

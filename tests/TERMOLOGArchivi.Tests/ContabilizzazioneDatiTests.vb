@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 102: heat metering (Contabilizzazione) data read back in the Italian culture, building lookups and the
 ' automatic share of the building's services.
-Public Class Issue102FTests
+Public Class ContabilizzazioneDatiTests
 
     Private Shared Function Scrivi(azione As Action(Of XmlWriter)) As String
         Dim sw As New StringWriter

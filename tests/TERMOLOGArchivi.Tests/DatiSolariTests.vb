@@ -9,7 +9,7 @@ Imports Xunit
 ' Issue 106 (set C): solar data saved and read back (renewable plants, monthly storage
 ' temperatures, the generic monthly load, obstacles, coil return pipes, batteries), the photovoltaic
 ' coverage with nothing entered yet, the sun due north, duplicated loads and the Superbonus cap.
-Public Class Issue106CTests
+Public Class DatiSolariTests
 
     Private Shared Function Cartella() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i106c_" & Guid.NewGuid().ToString("N"))).FullName

@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 102 (set C): tax-bonus input saved and read back, economic results copied, plants of a
 ' generator replacement applied and removed.
-Public Class Issue102CTests
+Public Class DetrazioniRisultatiEconomiciTests
 
     Private Shared Function Centrale(guid As String, stato As String) As cl_CentraleTermica
         Return New cl_CentraleTermica With {.GUID = guid, .Stato = stato}

@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 104 (set B): what a heat-loss element, a room and their results keep across a save and a
 ' reload.
-Public Class Issue104BTests
+Public Class DispersioniLocaliSalvataggioTests
 
     ' Writes an object as the last child of "w", with an element after "w", as the result files
     ' hold a room's or a heat loss's blocks.

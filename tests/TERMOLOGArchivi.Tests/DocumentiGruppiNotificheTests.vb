@@ -7,7 +7,7 @@ Imports Xunit
 ' Issue 108 (set B): the documents panel saved on a database that cannot be written, a cloud
 ' group confirmed without participants, and the notifications panel loaded again once
 ' notifications arrive.
-Public Class Issue108BTests
+Public Class DocumentiGruppiNotificheTests
 
     ''' <summary>Closes each message box as it opens.</summary>
     Private Shared Function ChiudiMessaggi() As Timer

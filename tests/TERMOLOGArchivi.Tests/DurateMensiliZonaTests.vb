@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 84: a zone's monthly durations are written only for months that are not zero; read back, each value must
 ' return to its own month (here cooling in July, heating in November), not to the next free loop index.
-Public Class Issue84hDurateTests
+Public Class DurateMensiliZonaTests
 
     <Fact> Sub Durate_rilette_restano_nel_loro_mese()
         Dim d As New clZR_OUTPUT_Durate_2013

@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 106 (set D): archive editors and searches (gas, expansion vessels, thermostatic valves), the
 ' survey's wizard and inspection dates saved and read back, and the make/model list of a missing table.
-Public Class Issue106DTests
+Public Class EditoriArchivioRilievoTests
 
     ''' <summary>A copy of the shipped archive where the program keeps it (Programma.Nome_db).</summary>
     Private Shared Function Archivio() As String

@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 104 (set E): windows (associations, Uw with an opaque transom, id after a save by GUID, the
 ' segmental arch) and a solar collector read back from XML.
-Public Class Issue104ETests
+Public Class FinestreCollettoreTests
 
     Private Shared Function NuovaRelazione() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i104e_" & Guid.NewGuid().ToString("N"))

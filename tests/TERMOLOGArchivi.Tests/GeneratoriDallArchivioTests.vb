@@ -6,7 +6,7 @@ Imports Xunit
 
 ' Issue 104 (set H): generators imported from the archive into the plant, an expansion vessel read from it, and a
 ' storage battery's XML read on a machine with another culture.
-Public Class Issue104HTests
+Public Class GeneratoriDallArchivioTests
 
     ''' <summary>A copy of the shipped archive where the program keeps it (Programma.Nome_db), as the home window's start puts it.</summary>
     Private Shared Function Archivio() As String

@@ -5,7 +5,7 @@ Imports Xunit
 ' Issue 106 (set E): generators saved and read back with their switches off, the simplified auxiliaries of a
 ' biomass boiler, a district-heating substation outdoors, the ground under a heat pump and a plant looked up
 ' by one system in one state.
-Public Class Issue106ETests
+Public Class GeneratoriSalvataggioTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i106e_" & Guid.NewGuid().ToString("N"))

@@ -9,7 +9,7 @@ Imports Xunit
 ' Issue 106 (set A): the Glaser check of a wall, the critical month of an air-change plant, the
 ' phase shift of a wall and its text, the date that picks the limits column, and the boundary
 ' conditions saved in a report.
-Public Class Issue106ATests
+Public Class GlaserMeseCriticoTests
 
     ' A wall of plaster, brick and insulation, checked with boundary conditions whose July is warm.
     Private Shared Function VerificaDelMuro(ByRef parete As Opaca) As Glaser.VerificaGlaser

@@ -3,7 +3,7 @@ Imports Classe = TERMOLOG.Archivi.BACS.BACS.E_CLASSE_BACS
 Imports Xunit
 
 ' Issue 84: the BACS class of the lighting daylight control.
-Public Class Issue84GIlluminazioneTests
+Public Class IlluminazioneBacsTests
 
     ' Manual central daylight control ranks worse for a non-residential building (D) than for a residential one (C).
     <Fact> Sub Regolazione_luce_diurna_manuale_non_residenziale_in_classe_D()

@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 106 (set G): a plant's ventilation loads and bill of quantities, a plant saved and read back, zones
 ' read from the project database, new zone names and a results file cut short.
-Public Class Issue106GTests
+Public Class ImpiantoVentilazioneComputoTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i106g_" & Guid.NewGuid().ToString("N"))

@@ -4,7 +4,7 @@ Imports Xunit
 
 ' Issue 102 (set A): a goods lift's copy, an obstacle drawn as a segment, empty pages of a print
 ' and a Stirling unit's corrections.
-Public Class Issue102ATests
+Public Class MontacarichiOstacoliStampaTests
 
     ' The copy of a goods lift keeps its data.
     <Fact> Sub Copia_del_montacarichi_ne_conserva_i_dati()

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
 Imports Xunit
 
 ' Issue 102 (set H): the hourly engine's saved generators and occupancy, and its occupancy check.
-Public Class Issue102HTests
+Public Class MotoreOrarioGeneratoriTests
 
     Private Shared Function Scrivi(scrittura As Action(Of Xml.XmlWriter)) As String
         Using sw As New StringWriter, w As New Xml.XmlTextWriter(sw)

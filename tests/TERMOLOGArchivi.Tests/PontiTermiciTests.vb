@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi.PontiTermici
 Imports Xunit
 
 ' Issue 106 (set B): thermal bridges built, edited, saved and read back.
-Public Class Issue106BTests
+Public Class PontiTermiciTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i106b_" & Guid.NewGuid().ToString("N"))

@@ -10,7 +10,7 @@ Imports Xunit
 ' Issue 108 (set C): starred materials and favourite structures picked from the archive lists, the
 ' envelope selector's element and direction groups, a material association cleared by the user, and
 ' a photo with an upper-case extension turned grey.
-Public Class Issue108CTests
+Public Class PreferitiSelettoreTests
 
     ''' <summary>A copy of the shipped archive where the program keeps it (Programma.Nome_db).</summary>
     Private Shared Function Archivio() As String

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Contabilizzazione
 Imports Xunit
 
-Public Class Issue102ETests
+Public Class QuoteStruttureLegge10Tests
 
     ' Ripartizione > quota involontaria per superficie with a cellar that is not heated: the heated flats share the
     ' whole 1000 thousandths between them and the cellar gets none.

@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 108 (set A): heating branches and their emitters, air handling units saved and read again,
 ' pipe sections in their dialog.
-Public Class Issue108ATests
+Public Class RamificazioniTerminaliTests
 
     Private Shared Sub Rilegge(scrivi As Action(Of Xml.XmlWriter), leggi As Action(Of Xml.XmlReader))
         Dim sw As New StringWriter

@@ -7,7 +7,7 @@ Imports Xunit
 ' Issue 102, set G: a schedule flagged unused stays unused after saving, a new moisture profile puts the
 ' occupant value in the occupied hours, the 52016 day window follows the zone's own bounds, and PopLayers
 ' gives back the layers that PushLayers saw visible.
-Public Class Issue102GTests
+Public Class ScheduleUmiditaTests
 
     <Fact> Sub Schedule_non_usato_riletto_resta_non_usato()
         Dim s As New clScheduling(clSchedulingCalcolo.E_DESTINAZIONE_USO_NEW.Residenziale)

@@ -9,7 +9,7 @@ Imports Xunit
 
 ' Issue 106 (set H): a plant segment dragged by a click on its extension, a targeted webinar from the cloud,
 ' revision dates across regional settings, a zone without volume through a scenario, an EpiX archive export.
-Public Class Issue106HTests
+Public Class SegmentoWebinarRevisioniTests
 
     Private Shared Function Cartella(nome As String) As String
         Dim d = Path.Combine(Path.GetTempPath(), "i106h_" & nome & "_" & Guid.NewGuid().ToString("N"))

@@ -7,7 +7,7 @@ Imports Xunit
 ' Issue 104 (set C): a sunspace result saved with all values zero, an envelope result cleared for
 ' a new calculation, a room with no window area beside a sunspace, and a zone's branches saved
 ' where the project folder has no "input" subfolder yet.
-Public Class Issue104CTests
+Public Class SerraRisultatiInvolucroTests
 
     ' A sunspace result with nothing to save is read back without taking the zone's closing tag.
     <Fact> Sub Serra_senza_valori_riletta_lascia_la_chiusura_della_zona()

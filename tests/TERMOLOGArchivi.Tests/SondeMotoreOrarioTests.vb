@@ -2,7 +2,7 @@ Imports System.IO
 Imports Xunit
 
 ' Issue 84: the hourly engine's saved probes, as 021 loads them back to show them.
-Public Class Issue84ATests
+Public Class SondeMotoreOrarioTests
 
     <Fact> Sub Le_sonde_salvate_si_rileggono_ognuna_con_i_suoi_valori()
         Dim sample = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "001_ENISODIS52016", "sample", "input.xml")

@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-Public Class Issue68aTests
+Public Class StrutturaCopiataTests
 
     ' Strutture > archive tree > "Aggiungi la struttura alla relazione" in a project whose id 1 is taken: the copy gets
     ' a new id, its layers go with it and the structure already there keeps its own.

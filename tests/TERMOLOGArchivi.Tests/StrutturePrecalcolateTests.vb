@@ -8,7 +8,7 @@ Imports Xunit
 
 ' Issue 104 (set F): opaque and precalculated structures saved, reloaded, looked up, listed and
 ' exported.
-Public Class Issue104FTests
+Public Class StrutturePrecalcolateTests
 
     ' A fresh copy of the empty report database, with the columns its update adds.
     Private Shared Function NuovaRelazione() As String

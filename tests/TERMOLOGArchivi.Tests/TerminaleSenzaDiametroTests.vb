@@ -3,7 +3,7 @@ Imports Xunit
 
 ' Issue 84: a radiator branch (no valve Kv) whose pipe diameter is left empty has no pipe loss to compute; the head left to its
 ' valve is the whole available head (500), not an infinite or undefined number.
-Public Class Issue84hTerminaleTests
+Public Class TerminaleSenzaDiametroTests
 
     <Fact> Sub Terminale_senza_diametro_lascia_alla_valvola_tutta_la_prevalenza()
         Dim t As New TerminaleEmissione With {.TerminaleSX = True, .WSx = 1163, .DiametroSx = "", .LunghezzaTuboSx = 2000,

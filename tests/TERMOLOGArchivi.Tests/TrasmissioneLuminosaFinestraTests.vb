@@ -4,7 +4,7 @@ Imports Xunit
 
 ' Issue 68, item 2: the window's light transmittance τ typed in the window editor is written to the report database
 ' and read back by the drawn room's FLDm; a τ of 0,72 must come back 0,72 (not 0).
-Public Class Issue68bTests
+Public Class TrasmissioneLuminosaFinestraTests
 
     <Fact> Sub Finestra_con_tau_072_scritta_e_riletta_tiene_072()
         Dim d = Path.Combine(Path.GetTempPath(), "i68b_" & Guid.NewGuid().ToString("N"))

@@ -2,7 +2,7 @@ Imports Classe = TERMOLOG.Archivi.BACS.BACS.E_CLASSE_BACS
 Imports Xunit
 
 ' Issue 84: the options the class buttons set for ventilation.
-Public Class Issue84GVentilazioneTests
+Public Class VentilazioneClassiTests
 
     ' Class C sets the outside airflow to its lowest option that reaches C: fixed control, class C, not B.
     <Fact> Sub Classe_C_imposta_portata_aria_esterna_in_classe_C()
