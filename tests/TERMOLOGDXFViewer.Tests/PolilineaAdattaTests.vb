@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports BRALEREX.DXF_Viewer
 Imports Xunit
 
-Public Class Issue98HTests
+Public Class PolilineaAdattaTests
     Private Shared Function Dxf(ParamArray entity As String()) As WW.Cad.Model.DxfModel
         Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".dxf")
         IO.File.WriteAllText(file, String.Join(vbCrLf, {"0", "SECTION", "2", "ENTITIES"}.Concat(entity).Concat({"0", "ENDSEC", "0", "EOF", ""})))
