@@ -3,7 +3,7 @@ Imports Xunit
 Imports Servizio = ServiceAUServer.ServerServiceAU
 
 ' Issue 112 (set A): a download that fails is not recorded as done.
-Public Class Issue112ATests
+Public Class DownloadFallitoTests
     Private ReadOnly d As String = Path.Combine(Path.GetTempPath(), "dwh112_" & Guid.NewGuid().ToString("N"))
 
     Sub New()
