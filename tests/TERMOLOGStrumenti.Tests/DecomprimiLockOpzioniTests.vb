@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-Public Class Issue98GTests
+Public Class DecomprimiLockOpzioniTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i98g_" & Guid.NewGuid().ToString("N"))

@@ -3,7 +3,7 @@ Imports TERMOLOG.Strumenti
 Imports TERMOLOG.Strumenti.Chart
 Imports Xunit
 
-Public Class Issue55Tests
+Public Class GeneraChartTests
 
     <Fact> Sub GeneraChart_Column_scrive_la_pagina_con_le_serie_dal_template_spedito()
         ' The Html folder the build puts beside the program (here beside the tests), installed in the user's folder as the

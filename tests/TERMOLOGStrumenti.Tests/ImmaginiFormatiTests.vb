@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-Public Class Issue98FTests
+Public Class ImmaginiFormatiTests
 
     ' The background wizard lets the user pick an icon file as picture and rotate it.
     <Fact> Sub Immagine_ICO_ruotata_non_va_persa()

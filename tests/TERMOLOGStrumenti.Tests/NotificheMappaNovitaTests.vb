@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-Public Class Issue98ETests
+Public Class NotificheMappaNovitaTests
 
     <Fact> Sub Notifiche_segnate_lette_non_cancellano_un_archivio_illeggibile()
         Dim f = Path.Combine(Path.GetTempPath(), "notifiche98_" & Guid.NewGuid().ToString("N") & ".xml")
