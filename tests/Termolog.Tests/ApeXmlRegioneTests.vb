@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 47, items 2-4: the APE XML's region code and floor, a lift entered from the transport tab.
-Public Class Issue47bTests
+Public Class ApeXmlRegioneTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 86 (F): what the project's repairs on opening (clDatabase.ArmonizzaInvolucro, ArmonizzaImpianti) write back.
-Public Class Issue86FTests
+Public Class ArmonizzaProgettoTests
 
     ' Runs one statement on the project's database, its one value (if any) as @valore; gives back the first column read.
     Private Shared Function Sql(testo As String, Optional valore As Object = "") As Object

@@ -3,7 +3,7 @@ Imports Xunit
 
 ' Issue 63, item 4: CAM 2.4.2 (as the Legge 10 checks) reads H'T and the EP limits of the project from the existing
 ' state's certificate (record 0).
-Public Class Issue63Tests
+Public Class CamLegge10Tests
 
     ' A new building in Verona, one wall of U 0,247 (no ventilation plant): the calculation's project reference-building
     ' pass fills the existing state's EP limits (they stayed 0: that pass was named by a member no pass ran), and H'T
@@ -12,7 +12,7 @@ Public Class Issue63Tests
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
         Try
-            Issue47aTests.Calcolato(0.247, comune:="Verona", regione:=TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Veneto, provincia:="VR")
+            ClasseApeComuneTests.Calcolato(0.247, comune:="Verona", regione:=TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Veneto, provincia:="VR")
             Dim cert As New clCertificazione_OUTPUT("", ClGlobal.folderTemp, ClGlobal.edificio.UnitàImmobiliari(0).GUID, False, False, False, False, "", ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO, False)
             cert.CaricaDaXML()
             Assert.Equal(0.247, cert.HprimoT_PRO, 3)

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 86 (B): a failed check keeps the CAM checklist failed, and an unreadable saved check file is released.
-Public Class Issue86BTests
+Public Class ChecklistCamTests
 
     Private Shared Function NuovoProgetto() As String
         ClGlobal.prog = New clProgetto

@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 60 (1): a new project, edited, is closed by the window's close in the demo version the README's start runs in
 ' (which saves nothing, so its close asks nothing).
-Public Class Issue60aTests
+Public Class ChiusuraNuovoProgettoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 47, item 1: the APE class of a project whose municipality the user enters on screen.
-Public Class Issue47aTests
+Public Class ClasseApeComuneTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

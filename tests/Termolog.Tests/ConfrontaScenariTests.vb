@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 92 (D): the comparison of scenarios (ctrTabConfronta, ctrTabConfrontaNew) and the scenario editor
 ' (frmConfronta_Scenario).
-Public Class Issue92DTests
+Public Class ConfrontaScenariTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

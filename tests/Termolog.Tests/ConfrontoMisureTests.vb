@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
 ' Issue 88 (G): the comparison's measure panels.
-Public Class Issue88GTests
+Public Class ConfrontoMisureTests
 
     Private Shared Function Campo(Of T)(o As Object, nome As String) As T
         Dim f = o.GetType().GetField("_" & nome, BindingFlags.Instance Or BindingFlags.NonPublic)

@@ -3,7 +3,7 @@ Imports Xunit
 
 ' Issue 47 (5): the general data's REGISTRA/ANNULLA bar, hidden once the data are saved, comes back when a field is
 ' edited again.
-Public Class Issue47cTests
+Public Class DatiGeneraliRegistraTests
 
     <Fact> Sub La_barra_registra_torna_a_una_nuova_modifica()
         Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()

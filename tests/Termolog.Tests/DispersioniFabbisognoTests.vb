@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 90 (A): the envelope table (ctrDispersioni) and its results panel (ctrDISPERSIONI_Fabbisogno).
-Public Class Issue90ATests
+Public Class DispersioniFabbisognoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

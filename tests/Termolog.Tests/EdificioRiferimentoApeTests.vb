@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 57: the APE's reference building with its transmission, V and S/V of a *.relx project, the regional V5 XML.
-Public Class Issue57Tests
+Public Class EdificioRiferimentoApeTests
 
     Private Shared Function Nel(Of T)(culturaIt As Func(Of T)) As T
         Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
@@ -31,7 +31,7 @@ Public Class Issue57Tests
     ' folder), so no transmission and no heating season: its need was 0 and so was EP_H,lim (EP limit 0: every class G).
     <Fact> Sub Riferimento_con_trasmissione_e_stagione_di_riscaldamento()
         Dim cert = Nel(Function()
-                           Issue47aTests.Calcolato(0.22, acs:=False)
+                           ClasseApeComuneTests.Calcolato(0.22, acs:=False)
                            Return Certificato()
                        End Function)
         Dim riferimento = XDocument.Load(Path.Combine(ClGlobal.folderTemp, "Risultati_INVOLUCRO_2_0_.xml"))
@@ -44,7 +44,7 @@ Public Class Issue57Tests
     ' gross volume (44 m² x 3 m) and dispersing surface are computed, in the certificate and in the APE XML.
     <Fact> Sub Progetto_relx_con_volume_e_SV_automatici()
         Dim cert = Nel(Function()
-                           Issue47aTests.Calcolato(0.22, svAuto:=False)
+                           ClasseApeComuneTests.Calcolato(0.22, svAuto:=False)
                            Return Certificato()
                        End Function)
         Assert.True(ClGlobal.edificio.SVAuto_2013)
@@ -62,7 +62,7 @@ Public Class Issue57Tests
     <Fact> Sub XML_regionale_V5_con_certificato_e_involucro()
         Dim xml = Path.Combine(Path.GetTempPath(), "APE_V5.xml")
         Nel(Function()
-                Issue47aTests.Calcolato(0.22, comune:="Savona", regione:=TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Liguria, provincia:="SV")
+                ClasseApeComuneTests.Calcolato(0.22, comune:="Savona", regione:=TERMOLOG.Archivi.Elementi.Comune.E_ID_REGIONE.Liguria, provincia:="SV")
                 Dim prg = ClGlobal.prog, ua = ClGlobal.edificio.UnitàImmobiliari(0)
                 prg.Indirizzo = "Via Paleocapa" : prg.NCivico = "3"
                 prg.CoordinateGISLat = "44,31" : prg.CoordinateGISLon = "8,48"

@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' The Structures tab's editors on a new project (as FinestraDatiProgettoTests opens them, behind the demo check).
-Public Class Issue59Tests
+Public Class EditoriStruttureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 90 (E): lists, imports and deletions that must keep the user's data where it belongs.
-Public Class Issue90ETests
+Public Class ElenchiImportEliminazioniTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 116 (G): the extended APE V5 export's identifiers, cadastral sub-units and pre-export checks.
-Public Class Issue116GTests
+Public Class EsportaApeV5Tests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

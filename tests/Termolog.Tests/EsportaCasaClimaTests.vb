@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 116 (C): the CasaClima export file of a building with no windows or no wall layers, and
 ' the overhangs and fins of a CENED+2.0 import given by distances.
-Public Class Issue116CTests
+Public Class EsportaCasaClimaTests
 
     Private Shared Function SalvaECarica(c As CASACLIMA.clCASACLIMA) As CASACLIMA.clCASACLIMA
         Dim f = Path.Combine(Path.GetTempPath(), "casaclima_" & Guid.NewGuid().ToString("N") & ".xml")

@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 94 (F): the window dialog (frm_FinestraNew) on a new project.
-Public Class Issue94FTests
+Public Class FinestraNewTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 94 (D): the main window's print list search, CENED 2.0 import and envelope labels on resize.
-Public Class Issue94DTests
+Public Class FinestraPrincipaleStampeTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

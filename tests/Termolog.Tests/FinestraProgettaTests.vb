@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 94 (H): the structure editor (frm_Progetta) as the Structures tab and the structure archive open it.
-Public Class Issue94HTests
+Public Class FinestraProgettaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

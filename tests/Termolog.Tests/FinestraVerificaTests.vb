@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 96 (A): the Glaser check window of a structure (frm_Verifica).
-Public Class Issue96ATests
+Public Class FinestraVerificaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

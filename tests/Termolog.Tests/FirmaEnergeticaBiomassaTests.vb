@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.DIAGNOSI
 Imports Xunit
 
 ' Issue 90 (B): energy signature readings, bill-of-quantities directives, biomass generator auxiliaries.
-Public Class Issue90BTests
+Public Class FirmaEnergeticaBiomassaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

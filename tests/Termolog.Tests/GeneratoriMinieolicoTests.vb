@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 90 (C): the plant's generators panel and the mini wind generator.
-Public Class Issue90CTests
+Public Class GeneratoriMinieolicoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

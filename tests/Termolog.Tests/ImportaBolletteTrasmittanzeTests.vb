@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 92 (G): the bill import and the losses import's transmittances.
-Public Class Issue92GTests
+Public Class ImportaBolletteTrasmittanzeTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

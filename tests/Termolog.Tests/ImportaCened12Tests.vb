@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 116 (set D): the CENED 1.2 import of walls and windows.
-Public Class Issue116DTests
+Public Class ImportaCened12Tests
 
     ' Wall 1: a technical-sheet structure with both U 0.5 and conductance 2.5, type 2 (15% for bridges), finishing
     ' grade 3. Element 7 lies on it facing outside; window 2 has an obstruction given by d = h = 3 and angle 0.

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 88 (A): the UNI/TS 11300 envelope (clInvolucro_2017 and its CONSIP and hourly variants).
-Public Class Issue88ATests
+Public Class Involucro2017Tests
 
     Private Shared Function Cartella() As String
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i88a_" & Guid.NewGuid().ToString("N"))).FullName

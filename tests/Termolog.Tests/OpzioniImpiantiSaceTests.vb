@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 94 (B): the plant systems' options (frmSI_Opzioni), the SACE certificate input (frmSACE_AQE) and the site
 ' inspection dialog (frmSopralluoghi).
-Public Class Issue94BTests
+Public Class OpzioniImpiantiSaceTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

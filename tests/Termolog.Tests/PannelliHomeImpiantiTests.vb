@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 90 (D): the home panels and the plant editors and wizards of 021.
-Public Class Issue90DTests
+Public Class PannelliHomeImpiantiTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

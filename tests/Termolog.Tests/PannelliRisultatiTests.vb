@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 92 (A): the results panels (scenario comparison, law 90 results with their problem list and pages, the
 ' paged results of one unit).
-Public Class Issue92ATests
+Public Class PannelliRisultatiTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

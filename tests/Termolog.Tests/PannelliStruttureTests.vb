@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 90 (F): what the structure panels save (hourly model, checks, layer grid).
-Public Class Issue90FTests
+Public Class PannelliStruttureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

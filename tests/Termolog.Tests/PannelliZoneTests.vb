@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 92 (E): zone panels that must keep what the user chose or typed.
-Public Class Issue92ETests
+Public Class PannelliZoneTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -2,7 +2,7 @@ Imports Xunit
 
 ' Issue 116 (E): the insulated pilotis base takes its own U; the CILAS file keeps typed text as typed; a
 ' quantities file written by Salva is read back by Carica.
-Public Class Issue116ETests
+Public Class PilotisCilasTests
 
     Private Shared Function FileTemp(nome As String) As String
         Return IO.Path.Combine(IO.Path.GetTempPath(), nome & Guid.NewGuid.ToString("N") & ".xml")

@@ -4,7 +4,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 94 (C): the files of a converted project, and the project saved as a copy.
-Public Class Issue94CTests
+Public Class ProgettoConvertitoCopiaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-Public Class Issue60bTests
+Public Class RelazioneDinamicaTests
 
     Private Shared Function Privato(o As Object, nome As String, ParamArray args As Object()) As Object
         Return o.GetType().GetMethod(nome, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(o, args)

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
 ' Issue 88 (B): the plant details read back from the CENED results.
-Public Class Issue88BTests
+Public Class RisultatiCenedImpiantiTests
 
     <Fact>
     Public Sub CENED_GasDellAcquaCaldaInUnMeseSenzaRiscaldamentoEntraNeiTotali()

@@ -2,7 +2,7 @@ Imports System.Xml
 Imports Xunit
 
 ' Issue 86 (E): the summer-load hourly results read back from their XML leave the reader on the element that follows the block.
-Public Class Issue86ETests
+Public Class RisultatiEstiviXmlTests
 
     <Fact> Sub Risultati_orari_estivi_riletti_come_ultimo_figlio_senza_consumare_il_genitore()
         Dim scritti As New Termolog.clCalcolo_CarichiEstivi_OUTPUT

@@ -3,7 +3,7 @@ Imports System.Xml
 Imports Xunit
 
 ' Issue 86 (A): the winter results read back every solar entry under its own orientation key.
-Public Class Issue86ATests
+Public Class RisultatiInvernaliSolariTests
 
     <Fact> Sub Risultati_inverno_riletti_con_tutte_le_esposizioni()
         Dim scritto As New Termolog.clOUTPUT_INV

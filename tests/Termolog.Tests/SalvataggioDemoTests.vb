@@ -6,7 +6,7 @@ Imports Xunit
 
 ' Issue 68, 3: in the demo version (the licence check's outcome, pVersioneDEMO), whose save writes nothing, the
 ' autosave leaves the project file untouched too.
-Public Class Issue68cTests
+Public Class SalvataggioDemoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 92 (C): the plant schema, the zone and system chooser and the unit's inspections.
-Public Class Issue92CTests
+Public Class SchemaImpiantoIspezioniTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

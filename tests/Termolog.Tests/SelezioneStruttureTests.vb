@@ -7,7 +7,7 @@ Imports Xunit
 
 ' Issue 92 (B): the structures tab (ctrSELEZIONE_Strutture): the UNI precalculated abacus, the project tree's preview,
 ' a wall copied from the project to the general archive.
-Public Class Issue92BTests
+Public Class SelezioneStruttureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

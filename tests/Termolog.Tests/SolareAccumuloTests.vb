@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 86 (C): a solar plant whose storage is missing is set up without storage, and a cooling-only tank gains heat.
-Public Class Issue86CTests
+Public Class SolareAccumuloTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i86c_" & Guid.NewGuid().ToString("N"))

@@ -5,7 +5,7 @@ Imports Termolog.VerificheDiLegge
 Imports Xunit
 
 ' Issue 88 (D): the Legge 10 report's chapters as clStampaL10_sf prints them.
-Public Class Issue88DTests
+Public Class StampaL10Tests
 
     ''' <summary>Chapter 9 (the shipped template, copied to the user's Templates folder as the start steps copy it) of a
     ''' Piemonte building whose two dwellings, heated each on its own, have the same name: the transmittance checks of both

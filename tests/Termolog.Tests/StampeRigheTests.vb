@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 88 (E): reports that must come to an end and list the rows that belong to them.
-Public Class Issue88ETests
+Public Class StampeRigheTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

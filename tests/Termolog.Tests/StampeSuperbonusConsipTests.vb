@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
 ' Issue 88 (C): the prints of the Superbonus statements and of the Consip diagnosis.
-Public Class Issue88CTests
+Public Class StampeSuperbonusConsipTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i88c_" & Guid.NewGuid().ToString("N"))

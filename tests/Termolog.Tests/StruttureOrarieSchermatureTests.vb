@@ -4,7 +4,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' Issue 94 (A): the hourly engine's structures, the insert-structure dialog's shading rows, the auxiliary-power dialog.
-Public Class Issue94ATests
+Public Class StruttureOrarieSchermatureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 86 (G): cooling tables of UNI/TS 11300 read along the right axes and corners, and saved lighting details reload whole.
-Public Class Issue86GTests
+Public Class TabelleRaffrescamentoTests
 
     Private Shared Function Cartella() As String
         Dim d = Path.Combine(Path.GetTempPath(), "i86g_" & Guid.NewGuid().ToString("N"))

@@ -6,7 +6,7 @@ Imports TERMOLOG.Strumenti
 Imports Xunit
 
 ' A glazing chosen in a new window (Strutture > Rel Serramento > Vetro e Schermature > Struttura), on a new project.
-Public Class Issue64Tests
+Public Class VetroFinestraTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -5,7 +5,7 @@ Imports Xunit
 
 ' Issue 94 (E): the bridges wizard keeps a short length as typed; the archive's duplicate with no fuel chosen writes
 ' nothing.
-Public Class Issue94ETests
+Public Class WizardPontiDuplicatoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 
 ' Issue 90 (G): the report wizard's structures step and the fee form.
-Public Class Issue90GTests
+Public Class WizardRelazioneStruttureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

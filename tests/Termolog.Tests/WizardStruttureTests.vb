@@ -6,7 +6,7 @@ Imports Xunit
 
 ' Issue 72: the Strutture ribbon's "Wizard" opens the structures wizard; what its Crea writes reaches the project's
 ' structures list, the roof under Coperture and the window with its shutter box.
-Public Class Issue72Tests
+Public Class WizardStruttureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
