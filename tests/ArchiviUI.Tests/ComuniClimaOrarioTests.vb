@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 108 (set E): the municipality search and its monthly grid, the hourly climate panel and its CSV import,
+' The municipality search and its monthly grid, the hourly climate panel and its CSV import,
 ' and the plant wizard's saved state.
 Public Class ComuniClimaOrarioTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
-' Issue 65: the municipality editor's monthly climate (UcEditComune, as 028's "modifica comune" opens it).
+' The municipality editor's monthly climate (UcEditComune, as 028's "modifica comune" opens it).
 Public Class EditComuneTests
 
     ' The monthly grid lies whole in its panel (58 px showed its header alone), and the temperatures typed into it are

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 108 (set F): the generator editors' saves and the generators' tree.
+' The generator editors' saves and the generators' tree.
 Public Class EditoriGeneratoriTests
 
     ''' <summary>The shipped archive made as the program's own (Programma.Nome_db), with the given statements run on it.</summary>

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 110, set A: the all-air plant panel of the wizard, the boiler editor's save and the generators' window.
+' The all-air plant panel of the wizard, the boiler editor's save and the generators' window.
 Public Class TuttariaCaldaieTests
 
     ''' <summary>The shipped archive as the program's own (Programma.Nome_db), which the panels and the editor read.</summary>

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 Imports Terminale = ArchiviUI.clWizardImpianti_TerminaleDiGeneratore
 
-' Issue 110 (set B): the plants the wizard builds when it ends (frmWizardImpianti_WizardCircuiti).
+' The plants the wizard builds when it ends (frmWizardImpianti_WizardCircuiti).
 Public Class WizardImpiantiCircuitiTests
     Const NP = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 

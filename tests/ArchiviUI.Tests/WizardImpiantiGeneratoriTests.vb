@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 108 (set G): the plant wizard's generator panels, on the program's archive and a one-zone building.
+' The plant wizard's generator panels, on the program's archive and a one-zone building.
 Public Class WizardImpiantiGeneratoriTests
 
     ''' <summary>The shipped archive as the program's own, with the generators given as (model, fluid, system); returns their ids.</summary>

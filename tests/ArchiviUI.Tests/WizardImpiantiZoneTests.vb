@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports Xunit
 Imports Terminale = ArchiviUI.clWizardImpianti_TerminaleDiGeneratore
 
-' Issue 108, set H: the plant wizard's page of zone connections and terminals, and the solar thermal page.
+' The plant wizard's page of zone connections and terminals, and the solar thermal page.
 Public Class WizardImpiantiZoneTests
     Const NP = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 

@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi.CanneFumarie
 Imports TERMOLOG.CanneFumarie
 Imports Xunit
 
-' Issue 110 (set C): the flue pipe's elliptical section and its losses dialog, the losses grid's sum, and the main
+' The flue pipe's elliptical section and its losses dialog, the losses grid's sum, and the main
 ' window's open and save of a project file.
 Public Class CanaleFumoPerditeTests
 

@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi.CanneFumarie
 Imports TERMOLOG.CanneFumarie
 Imports Xunit
 
-' Issue 110 (set D): the chimney-pot and chimney panes.
+' The chimney-pot and chimney panes.
 Public Class ComignoloCaminoTests
 
     Private Const NP = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Computi
 Imports Xunit
 
-' Issue 110 (set E): formulas of the take-off wizard, the user quantity in the take-off panel and a saved
+' Formulas of the take-off wizard, the user quantity in the take-off panel and a saved
 ' bill of quantities that can no longer be read.
 Public Class ComputoFormuleTests
 

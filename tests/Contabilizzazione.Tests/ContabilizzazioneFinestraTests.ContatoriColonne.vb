@@ -5,7 +5,7 @@ Imports Xunit
 
 Partial Public Class ContabilizzazioneFinestraTests
 
-    ' Issue 110, set H: the building's meter codes, the generator's split table, and the thermoregulation's riser and
+    ' The building's meter codes, the generator's split table, and the thermoregulation's riser and
     ' distribution panels.
 
     ' A building of two flats with heat meters: the last flat's meter code can be edited (the grid has no totals row,

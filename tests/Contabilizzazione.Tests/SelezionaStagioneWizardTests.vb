@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi.Contabilizzazione
 Imports TERMOLOG.Contabilizzazione
 Imports Xunit
 
-' Issue 112 (set A): the season chooser with nothing to choose, and the simple wizard's UNI EN 442 radiators
+' The season chooser with nothing to choose, and the simple wizard's UNI EN 442 radiators
 ' without a radiator model.
 Public Class SelezionaStagioneWizardTests
 

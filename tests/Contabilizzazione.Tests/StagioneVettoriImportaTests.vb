@@ -4,7 +4,7 @@ Imports TERMOLOG.Contabilizzazione
 Imports Syncfusion.Windows.Forms.Grid
 Imports Xunit
 
-' Issue 110 (set F): the coefficient of prospetto 101, the spreadsheet import's columns, the season's
+' The coefficient of prospetto 101, the spreadsheet import's columns, the season's
 ' energy carriers (unit cost, readings that are not numbers) and a project file cut short.
 Public Class StagioneVettoriImportaTests
 

@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Issue 84: wrong results of the hourly engine that a user sees.
+' Wrong results of the hourly engine that a user sees.
 Public Class UmiditaInternaTests
     Private ReadOnly cartella As String = IO.Path.Combine(IO.Path.GetTempPath(), "ENISODIS52016_84A_" & Guid.NewGuid.ToString("N"))
 

@@ -2,7 +2,7 @@ Imports Xunit
 Imports PONTITERMICI
 Imports TERMOLOG.Archivi.PontiTermici
 
-' Issue 96, set E: the triangle count the calculation stores, the condition layers of the drawing's DXF export, and a
+' The triangle count the calculation stores, the condition layers of the drawing's DXF export, and a
 ' pasted coordinate table with its header row.
 Public Class CalcoloDxfTabellaTests
 

@@ -2,7 +2,7 @@ Imports Xunit
 Imports PONTITERMICI
 Imports devDept.Geometry
 
-' Issue 96 (set F): the quadratic heat element, the inclined cut and the move dialog.
+' The quadratic heat element, the inclined cut and the move dialog.
 Public Class ElementoQuadraticoTaglioTests
 
     ' FEM: the six-node heat element on the unit right triangle (k = 2): a uniform temperature gives no heat flow and

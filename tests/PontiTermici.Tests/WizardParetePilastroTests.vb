@@ -1,7 +1,7 @@
 Imports Xunit
 Imports PONTITERMICI
 
-' Issue 54: the wall-with-pillar wizard finished before its conditions page, and with its pillar insulated.
+' The wall-with-pillar wizard finished before its conditions page, and with its pillar insulated.
 Public Class WizardParetePilastroTests
 
     ' the bridge's FEM calculation, past the licence check as frmMain's Calcolo tab runs it, within the wait

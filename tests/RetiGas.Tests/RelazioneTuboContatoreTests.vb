@@ -3,7 +3,7 @@ Imports Nevron.Diagram
 Imports TERMOLOG.RetiGas
 Imports Xunit
 
-' The gas-network jobs that issue 96's set G mended, as a user meets them.
+' The gas-network jobs that were mended, as a user meets them.
 Public Class RelazioneTuboContatoreTests
     Shared Sub New()
         ' the archive and the templates, as the main tests' start steps put them in the user's folder

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 98, set D: the panel archive picked from, and the sun chart's zoom to extents.
+' The panel archive picked from, and the sun chart's zoom to extents.
 Public Class ArchivioPannelliZoomTests
 
     ' The solar panels' archive opened to pick a panel (the thermal window's archive button opens it so): a panel of the

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 96, set H: the grid of the appliances in use in a month (ctrConsumoDettagliato).
+' The grid of the appliances in use in a month (ctrConsumoDettagliato).
 Public Class ConsumoDettagliatoTests
 
     Private Shared Function campo(f As Object, nome As String) As Object

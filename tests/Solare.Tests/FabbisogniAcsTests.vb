@@ -1,7 +1,7 @@
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 65: the hot-water needs dialog (Pannello > Fabbisogni) of the thermal window.
+' The hot-water needs dialog (Pannello > Fabbisogni) of the thermal window.
 Public Class FabbisogniAcsTests
 
     ' The dialog opens (its table of temperatures and efficiencies had no column count, and Mono's layout threw in its

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 69, item 1: a non-residential need in the hot-water needs dialog (Pannello > Fabbisogni) of the thermal window.
+' A non-residential need in the hot-water needs dialog (Pannello > Fabbisogni) of the thermal window.
 Public Class FabbisogniNonResidenzialiTests
 
     ' E.2, "Nuova attività", then the activity cell is clicked where the code puts the activity column (what the grid's

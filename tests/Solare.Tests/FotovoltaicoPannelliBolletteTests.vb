@@ -3,7 +3,7 @@ Imports Syncfusion.Windows.Forms.Grid
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 98, set A: the photovoltaic window's panels, its bills and a day's electrical loads.
+' The photovoltaic window's panels, its bills and a day's electrical loads.
 Public Class FotovoltaicoPannelliBolletteTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

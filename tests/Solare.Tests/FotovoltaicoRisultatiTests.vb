@@ -1,7 +1,7 @@
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 98, set C: the photovoltaic results page, and the self-consumption exchange page.
+' The photovoltaic results page, and the self-consumption exchange page.
 Public Class FotovoltaicoRisultatiTests
 
     Private Const NP = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Solare
 Imports Xunit
 
-' Issue 98, set B: the solar thermal window, its project data and its saving.
+' The solar thermal window, its project data and its saving.
 Public Class SolareTermicoTests
 
     Private Shared Function campo(f As Object, nome As String) As Object

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-' Issue 112 (set D): the main window's drawing commands out of the 3D view, a project file that
+' The main window's drawing commands out of the 3D view, a project file that
 ' cannot be read, the archive reconciliation of windows and the costs and areas of the
 ' interventions.
 Public Class FinestraPrincipaleTests

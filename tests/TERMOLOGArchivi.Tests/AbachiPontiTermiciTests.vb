@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi.Elementi
 Imports TERMOLOG.Archivi.ElementiGrafici
 Imports Xunit
 
-' Issue 104 (set G): the Swiss and Lombardy thermal bridge abacuses, the orientation of a due-south wall and a
+' The Swiss and Lombardy thermal bridge abacuses, the orientation of a due-south wall and a
 ' window's thickness after a hit test.
 Public Class AbachiPontiTermiciTests
 

@@ -5,7 +5,7 @@ Imports System.Threading
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 104 (set D): the impact noise rating from a spectrum, a light double wall's formula, an
+' The impact noise rating from a spectrum, a light double wall's formula, an
 ' acoustic row saved beside another type's row, and a thermostatic valve's presetting curve.
 Public Class AcusticaValvoleTests
 

@@ -3,7 +3,7 @@ Imports System.Xml
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 84: an overhang saved to XML and read back keeps its id, its description and its type.
+' An overhang saved to XML and read back keeps its id, its description and its type.
 Public Class AggettoXmlTests
 
     <Fact> Sub Aggetto_riletto_tiene_id_descrizione_e_tipo()

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 108 (set D): people gains by the temperature table, a typed storage loss coefficient, a
+' People gains by the temperature table, a typed storage loss coefficient, a
 ' cogenerator's storage link and its save with normalised curves, phrases without a code, a
 ' window's profiles when another list is loaded and a one-section schedule template.
 Public Class ApportiPersoneCogeneratoreTests

@@ -5,7 +5,7 @@ Imports System.Xml.Linq
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 106 (set F): plant archive lists, pipe sections copied and exported, cooling branches and
+' Plant archive lists, pipe sections copied and exported, cooling branches and
 ' their terminals, a renovation's date, emitters cleaned from a zone's branch file.
 Public Class ArchivioImpiantiTubazioniTests
 

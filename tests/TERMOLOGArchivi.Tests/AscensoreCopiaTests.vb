@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 84: the copy of a lift.
+' The copy of a lift.
 Public Class AscensoreCopiaTests
 
     ' The copy of a lift keeps its data.

@@ -3,7 +3,7 @@ Imports System.Xml
 Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
 Imports Xunit
 
-' Issue 84: with no resistance passed, CalcolaDik takes the element's layer resistance as 1/U less the two surface
+' With no resistance passed, CalcolaDik takes the element's layer resistance as 1/U less the two surface
 ' resistances (U 0,5 with the default coefficients: 2 - 1/8 - 1/23 ≈ 1,8315), not the whole 1/U.
 Public Class CalcolaDikTests
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.CanneFumarie
 Imports Xunit
 
-' Issue 102, set B: flue fitting coefficients, the copy of a flue project, the year calendar of the schedules.
+' Flue fitting coefficients, the copy of a flue project, the year calendar of the schedules.
 Public Class CanneFumarieCalendarioTests
 
     ' A 45° branch loses less than a 90° one.

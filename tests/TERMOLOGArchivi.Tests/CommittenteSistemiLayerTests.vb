@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
 Imports Xunit
 
-' Issue 104 (set A): a client's company data and picture through a saved building, plant systems
+' A client's company data and picture through a saved building, plant systems
 ' and layers saved and read back, and a room outline that starts in the middle of a side.
 Public Class CommittenteSistemiLayerTests
 

@@ -5,7 +5,7 @@ Imports System.Xml
 Imports TERMOLOG.Archivi.Contabilizzazione
 Imports Xunit
 
-' Issue 102: heat metering (Contabilizzazione) data read back in the Italian culture, building lookups and the
+' Heat metering (Contabilizzazione) data read back in the Italian culture, building lookups and the
 ' automatic share of the building's services.
 Public Class ContabilizzazioneDatiTests
 

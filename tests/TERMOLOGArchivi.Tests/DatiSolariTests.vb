@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Solare
 Imports Xunit
 
-' Issue 106 (set C): solar data saved and read back (renewable plants, monthly storage
+' Solar data saved and read back (renewable plants, monthly storage
 ' temperatures, the generic monthly load, obstacles, coil return pipes, batteries), the photovoltaic
 ' coverage with nothing entered yet, the sun due north, duplicated loads and the Superbonus cap.
 Public Class DatiSolariTests

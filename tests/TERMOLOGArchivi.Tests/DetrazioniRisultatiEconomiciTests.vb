@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
-' Issue 102 (set C): tax-bonus input saved and read back, economic results copied, plants of a
+' Tax-bonus input saved and read back, economic results copied, plants of a
 ' generator replacement applied and removed.
 Public Class DetrazioniRisultatiEconomiciTests
 

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 104 (set B): what a heat-loss element, a room and their results keep across a save and a
+' What a heat-loss element, a room and their results keep across a save and a
 ' reload.
 Public Class DispersioniLocaliSalvataggioTests
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 108 (set B): the documents panel saved on a database that cannot be written, a cloud
+' The documents panel saved on a database that cannot be written, a cloud
 ' group confirmed without participants, and the notifications panel loaded again once
 ' notifications arrive.
 Public Class DocumentiGruppiNotificheTests

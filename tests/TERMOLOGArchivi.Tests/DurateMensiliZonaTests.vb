@@ -3,7 +3,7 @@ Imports System.Xml
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 84: a zone's monthly durations are written only for months that are not zero; read back, each value must
+' A zone's monthly durations are written only for months that are not zero; read back, each value must
 ' return to its own month (here cooling in July, heating in November), not to the next free loop index.
 Public Class DurateMensiliZonaTests
 

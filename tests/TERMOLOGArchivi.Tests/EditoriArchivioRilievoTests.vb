@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 106 (set D): archive editors and searches (gas, expansion vessels, thermostatic valves), the
+' Archive editors and searches (gas, expansion vessels, thermostatic valves), the
 ' survey's wizard and inspection dates saved and read back, and the make/model list of a missing table.
 Public Class EditoriArchivioRilievoTests
 

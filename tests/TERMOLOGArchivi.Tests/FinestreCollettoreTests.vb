@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 104 (set E): windows (associations, Uw with an opaque transom, id after a save by GUID, the
+' Windows (associations, Uw with an opaque transom, id after a save by GUID, the
 ' segmental arch) and a solar collector read back from XML.
 Public Class FinestreCollettoreTests
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.Elementi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 104 (set H): generators imported from the archive into the plant, an expansion vessel read from it, and a
+' Generators imported from the archive into the plant, an expansion vessel read from it, and a
 ' storage battery's XML read on a machine with another culture.
 Public Class GeneratoriDallArchivioTests
 

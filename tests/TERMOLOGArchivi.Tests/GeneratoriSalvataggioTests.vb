@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 106 (set E): generators saved and read back with their switches off, the simplified auxiliaries of a
+' Generators saved and read back with their switches off, the simplified auxiliaries of a
 ' biomass boiler, a district-heating substation outdoors, the ground under a heat pump and a plant looked up
 ' by one system in one state.
 Public Class GeneratoriSalvataggioTests

@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 106 (set A): the Glaser check of a wall, the critical month of an air-change plant, the
+' The Glaser check of a wall, the critical month of an air-change plant, the
 ' phase shift of a wall and its text, the date that picks the limits column, and the boundary
 ' conditions saved in a report.
 Public Class GlaserMeseCriticoTests

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi.BACS.BACS_L
 Imports Classe = TERMOLOG.Archivi.BACS.BACS.E_CLASSE_BACS
 Imports Xunit
 
-' Issue 84: the BACS class of the lighting daylight control.
+' The BACS class of the lighting daylight control.
 Public Class IlluminazioneBacsTests
 
     ' Manual central daylight control ranks worse for a non-residential building (D) than for a residential one (C).

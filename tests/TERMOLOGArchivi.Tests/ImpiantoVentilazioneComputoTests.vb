@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 106 (set G): a plant's ventilation loads and bill of quantities, a plant saved and read back, zones
+' A plant's ventilation loads and bill of quantities, a plant saved and read back, zones
 ' read from the project database, new zone names and a results file cut short.
 Public Class ImpiantoVentilazioneComputoTests
 

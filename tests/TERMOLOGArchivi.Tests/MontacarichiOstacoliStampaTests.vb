@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Geometria
 Imports Xunit
 
-' Issue 102 (set A): a goods lift's copy, an obstacle drawn as a segment, empty pages of a print
+' A goods lift's copy, an obstacle drawn as a segment, empty pages of a print
 ' and a Stirling unit's corrections.
 Public Class MontacarichiOstacoliStampaTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Archivi.EN_ISO_DIS_52016
 Imports Xunit
 
-' Issue 102 (set H): the hourly engine's saved generators and occupancy, and its occupancy check.
+' The hourly engine's saved generators and occupancy, and its occupancy check.
 Public Class MotoreOrarioGeneratoriTests
 
     Private Shared Function Scrivi(scrittura As Action(Of Xml.XmlWriter)) As String

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi.Elementi
 Imports TERMOLOG.Archivi.PontiTermici
 Imports Xunit
 
-' Issue 106 (set B): thermal bridges built, edited, saved and read back.
+' Thermal bridges built, edited, saved and read back.
 Public Class PontiTermiciTests
 
     Private Shared Function Cartella() As String

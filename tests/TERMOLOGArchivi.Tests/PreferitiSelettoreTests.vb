@@ -7,7 +7,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 108 (set C): starred materials and favourite structures picked from the archive lists, the
+' Starred materials and favourite structures picked from the archive lists, the
 ' envelope selector's element and direction groups, a material association cleared by the user, and
 ' a photo with an upper-case extension turned grey.
 Public Class PreferitiSelettoreTests

@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 108 (set A): heating branches and their emitters, air handling units saved and read again,
+' Heating branches and their emitters, air handling units saved and read again,
 ' pipe sections in their dialog.
 Public Class RamificazioniTerminaliTests
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi.DIAGNOSI
 Imports TERMOLOG.Archivi.DXF
 Imports Xunit
 
-' Issue 102, set G: a schedule flagged unused stays unused after saving, a new moisture profile puts the
+' A schedule flagged unused stays unused after saving, a new moisture profile puts the
 ' occupant value in the occupied hours, the 52016 day window follows the zone's own bounds, and PopLayers
 ' gives back the layers that PushLayers saw visible.
 Public Class ScheduleUmiditaTests

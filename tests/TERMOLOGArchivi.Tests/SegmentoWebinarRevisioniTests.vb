@@ -7,7 +7,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 106 (set H): a plant segment dragged by a click on its extension, a targeted webinar from the cloud,
+' A plant segment dragged by a click on its extension, a targeted webinar from the cloud,
 ' revision dates across regional settings, a zone without volume through a scenario, an EpiX archive export.
 Public Class SegmentoWebinarRevisioniTests
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 104 (set C): a sunspace result saved with all values zero, an envelope result cleared for
+' A sunspace result saved with all values zero, an envelope result cleared for
 ' a new calculation, a room with no window area beside a sunspace, and a zone's branches saved
 ' where the project folder has no "input" subfolder yet.
 Public Class SerraRisultatiInvolucroTests

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Xunit
 
-' Issue 84: the hourly engine's saved probes, as 021 loads them back to show them.
+' The hourly engine's saved probes, as 021 loads them back to show them.
 Public Class SondeMotoreOrarioTests
 
     <Fact> Sub Le_sonde_salvate_si_rileggono_ognuna_con_i_suoi_valori()

@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 104 (set F): opaque and precalculated structures saved, reloaded, looked up, listed and
+' Opaque and precalculated structures saved, reloaded, looked up, listed and
 ' exported.
 Public Class StrutturePrecalcolateTests
 

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi.Contabilizzazione
 Imports Xunit
 
-' Issue 84: a radiator branch (no valve Kv) whose pipe diameter is left empty has no pipe loss to compute; the head left to its
+' A radiator branch (no valve Kv) whose pipe diameter is left empty has no pipe loss to compute; the head left to its
 ' valve is the whole available head (500), not an infinite or undefined number.
 Public Class TerminaleSenzaDiametroTests
 

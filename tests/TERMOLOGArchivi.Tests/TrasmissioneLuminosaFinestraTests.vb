@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 68, item 2: the window's light transmittance τ typed in the window editor is written to the report database
+' The window's light transmittance τ typed in the window editor is written to the report database
 ' and read back by the drawn room's FLDm; a τ of 0,72 must come back 0,72 (not 0).
 Public Class TrasmissioneLuminosaFinestraTests
 

@@ -2,7 +2,7 @@ Imports TERMOLOG.Archivi.BonusFiscali
 Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
-' Issue 102: a market rate equal to inflation gives a real rate of zero, and the evaluation must still
+' A market rate equal to inflation gives a real rate of zero, and the evaluation must still
 ' give numbers; an initial cost with useful life 0 is bought once, in year 0; an IRPEF owner of a
 ' non-instrumental building is not told that the building is non-instrumental when Ecobonus is refused.
 Public Class ValutazioneEconomicaTests

@@ -1,7 +1,7 @@
 Imports Classe = TERMOLOG.Archivi.BACS.BACS.E_CLASSE_BACS
 Imports Xunit
 
-' Issue 84: the options the class buttons set for ventilation.
+' The options the class buttons set for ventilation.
 Public Class VentilazioneClassiTests
 
     ' Class C sets the outside airflow to its lowest option that reaches C: fixed control, class C, not B.

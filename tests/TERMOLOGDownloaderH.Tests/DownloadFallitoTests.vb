@@ -2,7 +2,7 @@ Imports System.IO
 Imports Xunit
 Imports Servizio = ServiceAUServer.ServerServiceAU
 
-' Issue 112 (set A): a download that fails is not recorded as done.
+' A download that fails is not recorded as done.
 Public Class DownloadFallitoTests
     Private ReadOnly d As String = Path.Combine(Path.GetTempPath(), "dwh112_" & Guid.NewGuid().ToString("N"))
 

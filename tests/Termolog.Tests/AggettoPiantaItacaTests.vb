@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 116 (H): the overhang dialog, the simplified plan's wall letters and the Itaca take-off.
+' The overhang dialog, the simplified plan's wall letters and the Itaca take-off.
 Public Class AggettoPiantaItacaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

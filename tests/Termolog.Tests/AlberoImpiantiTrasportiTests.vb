@@ -4,7 +4,7 @@ Imports DevComponents.AdvTree
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 52, items 2-3: a heating system renamed and saved is renamed in its tree; a stair lift in the transport tree.
+' A heating system renamed and saved is renamed in its tree; a stair lift in the transport tree.
 Public Class AlberoImpiantiTrasportiTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

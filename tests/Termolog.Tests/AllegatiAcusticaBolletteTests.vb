@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 88 (F): the report's annex choices, a wall's acoustic parameters and the bills' year buttons.
+' The report's annex choices, a wall's acoustic parameters and the bills' year buttons.
 Public Class AllegatiAcusticaBolletteTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

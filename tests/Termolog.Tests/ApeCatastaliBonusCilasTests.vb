@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi.Certificazione
 Imports Termolog.BonusFiscali.clBonusFiscali
 Imports Xunit
 
-' Issue 116 (B): the APE cadastral sub-units, the pre-works panel, the tax-bonus checks and the CILAS works text.
+' The APE cadastral sub-units, the pre-works panel, the tax-bonus checks and the CILAS works text.
 Public Class ApeCatastaliBonusCilasTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 47, items 2-4: the APE XML's region code and floor, a lift entered from the transport tab.
+' The APE XML's region code and floor, a lift entered from the transport tab.
 Public Class ApeXmlRegioneTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -2,7 +2,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 86 (F): what the project's repairs on opening (clDatabase.ArmonizzaInvolucro, ArmonizzaImpianti) write back.
+' What the project's repairs on opening (clDatabase.ArmonizzaInvolucro, ArmonizzaImpianti) write back.
 Public Class ArmonizzaProgettoTests
 
     ' Runs one statement on the project's database, its one value (if any) as @valore; gives back the first column read.

@@ -1,7 +1,7 @@
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 63, item 4: CAM 2.4.2 (as the Legge 10 checks) reads H'T and the EP limits of the project from the existing
+' CAM 2.4.2 (as the Legge 10 checks) reads H'T and the EP limits of the project from the existing
 ' state's certificate (record 0).
 Public Class CamLegge10Tests
 

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 86 (D): the UNI/TS 11300 certificate sums take the zones' areal heat capacity as an area-weighted mean.
+' The UNI/TS 11300 certificate sums take the zones' areal heat capacity as an area-weighted mean.
 Public Class CapacitaTermicaCertificatoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

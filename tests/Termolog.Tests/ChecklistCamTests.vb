@@ -2,7 +2,7 @@ Imports Termolog.VerificheDiLegge
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 86 (B): a failed check keeps the CAM checklist failed, and an unreadable saved check file is released.
+' A failed check keeps the CAM checklist failed, and an unreadable saved check file is released.
 Public Class ChecklistCamTests
 
     Private Shared Function NuovoProgetto() As String

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 60 (1): a new project, edited, is closed by the window's close in the demo version the README's start runs in
+' A new project, edited, is closed by the window's close in the demo version the README's start runs in
 ' (which saves nothing, so its close asks nothing).
 Public Class ChiusuraNuovoProgettoTests
 

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 47, item 1: the APE class of a project whose municipality the user enters on screen.
+' The APE class of a project whose municipality the user enters on screen.
 Public Class ClasseApeComuneTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
-' Issue 92 (D): the comparison of scenarios (ctrTabConfronta, ctrTabConfrontaNew) and the scenario editor
+' The comparison of scenarios (ctrTabConfronta, ctrTabConfrontaNew) and the scenario editor
 ' (frmConfronta_Scenario).
 Public Class ConfrontaScenariTests
 

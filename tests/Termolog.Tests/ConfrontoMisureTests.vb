@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
-' Issue 88 (G): the comparison's measure panels.
+' The comparison's measure panels.
 Public Class ConfrontoMisureTests
 
     Private Shared Function Campo(Of T)(o As Object, nome As String) As T

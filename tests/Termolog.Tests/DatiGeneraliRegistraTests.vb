@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Xunit
 
-' Issue 47 (5): the general data's REGISTRA/ANNULLA bar, hidden once the data are saved, comes back when a field is
+' The general data's REGISTRA/ANNULLA bar, hidden once the data are saved, comes back when a field is
 ' edited again.
 Public Class DatiGeneraliRegistraTests
 

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 90 (A): the envelope table (ctrDispersioni) and its results panel (ctrDISPERSIONI_Fabbisogno).
+' The envelope table (ctrDispersioni) and its results panel (ctrDISPERSIONI_Fabbisogno).
 Public Class DispersioniFabbisognoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 57: the APE's reference building with its transmission, V and S/V of a *.relx project, the regional V5 XML.
+' The APE's reference building with its transmission, V and S/V of a *.relx project, the regional V5 XML.
 Public Class EdificioRiferimentoApeTests
 
     Private Shared Function Nel(Of T)(culturaIt As Func(Of T)) As T

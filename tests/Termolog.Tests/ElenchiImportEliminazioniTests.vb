@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 90 (E): lists, imports and deletions that must keep the user's data where it belongs.
+' Lists, imports and deletions that must keep the user's data where it belongs.
 Public Class ElenchiImportEliminazioniTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -4,7 +4,7 @@ Imports System.Runtime.Serialization
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 116 (G): the extended APE V5 export's identifiers, cadastral sub-units and pre-export checks.
+' The extended APE V5 export's identifiers, cadastral sub-units and pre-export checks.
 Public Class EsportaApeV5Tests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports Termolog
 Imports Xunit
 
-' Issue 116 (C): the CasaClima export file of a building with no windows or no wall layers, and
+' The CasaClima export file of a building with no windows or no wall layers, and
 ' the overhangs and fins of a CENED+2.0 import given by distances.
 Public Class EsportaCasaClimaTests
 

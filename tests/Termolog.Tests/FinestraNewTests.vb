@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 94 (F): the window dialog (frm_FinestraNew) on a new project.
+' The window dialog (frm_FinestraNew) on a new project.
 Public Class FinestraNewTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

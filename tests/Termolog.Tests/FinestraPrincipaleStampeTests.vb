@@ -4,7 +4,7 @@ Imports DevComponents.DotNetBar
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 94 (D): the main window's print list search, CENED 2.0 import and envelope labels on resize.
+' The main window's print list search, CENED 2.0 import and envelope labels on resize.
 Public Class FinestraPrincipaleStampeTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 94 (H): the structure editor (frm_Progetta) as the Structures tab and the structure archive open it.
+' The structure editor (frm_Progetta) as the Structures tab and the structure archive open it.
 Public Class FinestraProgettaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 96 (A): the Glaser check window of a structure (frm_Verifica).
+' The Glaser check window of a structure (frm_Verifica).
 Public Class FinestraVerificaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.DIAGNOSI
 Imports Xunit
 
-' Issue 90 (B): energy signature readings, bill-of-quantities directives, biomass generator auxiliaries.
+' Energy signature readings, bill-of-quantities directives, biomass generator auxiliaries.
 Public Class FirmaEnergeticaBiomassaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

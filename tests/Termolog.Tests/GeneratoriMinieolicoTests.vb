@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 90 (C): the plant's generators panel and the mini wind generator.
+' The plant's generators panel and the mini wind generator.
 Public Class GeneratoriMinieolicoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

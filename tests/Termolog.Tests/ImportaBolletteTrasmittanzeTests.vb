@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 92 (G): the bill import and the losses import's transmittances.
+' The bill import and the losses import's transmittances.
 Public Class ImportaBolletteTrasmittanzeTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

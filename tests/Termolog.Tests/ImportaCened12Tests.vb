@@ -4,7 +4,7 @@ Imports System.Xml.Serialization
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 116 (set D): the CENED 1.2 import of walls and windows.
+' The CENED 1.2 import of walls and windows.
 Public Class ImportaCened12Tests
 
     ' Wall 1: a technical-sheet structure with both U 0.5 and conductance 2.5, type 2 (15% for bridges), finishing

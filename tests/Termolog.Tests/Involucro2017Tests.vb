@@ -4,7 +4,7 @@ Imports System.Text
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 88 (A): the UNI/TS 11300 envelope (clInvolucro_2017 and its CONSIP and hourly variants).
+' The UNI/TS 11300 envelope (clInvolucro_2017 and its CONSIP and hourly variants).
 Public Class Involucro2017Tests
 
     Private Shared Function Cartella() As String

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 63, 3: "Nuove Bollette" of the Bollette tab (028's frmDiagnosi_Bollette) for a heating that is not centralised:
+' "Nuove Bollette" of the Bollette tab (028's frmDiagnosi_Bollette) for a heating that is not centralised:
 ' three monthly bills OK'd with no POD asked (021 has no PV plant) are the unit's bills the energy gap reads.
 Public Class NuoveBolletteTests
 

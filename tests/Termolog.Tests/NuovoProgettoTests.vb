@@ -5,8 +5,8 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 58: a new project's BACS (1), the H'T window of a new building (3), the tabular zones (4), the bills the energy
-' gap reads (5), each on the window as the start makes a new project.
+' A new project's BACS, the H'T window of a new building, the tabular zones, the bills the energy
+' gap reads, each on the window as the start makes a new project.
 Public Class NuovoProgettoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 94 (B): the plant systems' options (frmSI_Opzioni), the SACE certificate input (frmSACE_AQE) and the site
+' The plant systems' options (frmSI_Opzioni), the SACE certificate input (frmSACE_AQE) and the site
 ' inspection dialog (frmSopralluoghi).
 Public Class OpzioniImpiantiSaceTests
 

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 90 (D): the home panels and the plant editors and wizards of 021.
+' The home panels and the plant editors and wizards of 021.
 Public Class PannelliHomeImpiantiTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

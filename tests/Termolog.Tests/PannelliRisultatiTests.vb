@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 92 (A): the results panels (scenario comparison, law 90 results with their problem list and pages, the
+' The results panels (scenario comparison, law 90 results with their problem list and pages, the
 ' paged results of one unit).
 Public Class PannelliRisultatiTests
 

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 90 (F): what the structure panels save (hourly model, checks, layer grid).
+' What the structure panels save (hourly model, checks, layer grid).
 Public Class PannelliStruttureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 92 (E): zone panels that must keep what the user chose or typed.
+' Zone panels that must keep what the user chose or typed.
 Public Class PannelliZoneTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

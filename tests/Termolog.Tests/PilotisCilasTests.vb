@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Issue 116 (E): the insulated pilotis base takes its own U; the CILAS file keeps typed text as typed; a
+' The insulated pilotis base takes its own U; the CILAS file keeps typed text as typed; a
 ' quantities file written by Salva is read back by Carica.
 Public Class PilotisCilasTests
 

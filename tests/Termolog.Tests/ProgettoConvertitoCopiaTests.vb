@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 94 (C): the files of a converted project, and the project saved as a copy.
+' The files of a converted project, and the project saved as a copy.
 Public Class ProgettoConvertitoCopiaTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

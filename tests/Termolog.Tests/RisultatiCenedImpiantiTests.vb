@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 88 (B): the plant details read back from the CENED results.
+' The plant details read back from the CENED results.
 Public Class RisultatiCenedImpiantiTests
 
     <Fact>

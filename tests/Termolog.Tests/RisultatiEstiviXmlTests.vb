@@ -1,7 +1,7 @@
 Imports System.Xml
 Imports Xunit
 
-' Issue 86 (E): the summer-load hourly results read back from their XML leave the reader on the element that follows the block.
+' The summer-load hourly results read back from their XML leave the reader on the element that follows the block.
 Public Class RisultatiEstiviXmlTests
 
     <Fact> Sub Risultati_orari_estivi_riletti_come_ultimo_figlio_senza_consumare_il_genitore()

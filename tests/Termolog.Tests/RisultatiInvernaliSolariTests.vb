@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Xml
 Imports Xunit
 
-' Issue 86 (A): the winter results read back every solar entry under its own orientation key.
+' The winter results read back every solar entry under its own orientation key.
 Public Class RisultatiInvernaliSolariTests
 
     <Fact> Sub Risultati_inverno_riletti_con_tutte_le_esposizioni()

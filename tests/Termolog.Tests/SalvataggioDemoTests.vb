@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 68, 3: in the demo version (the licence check's outcome, pVersioneDEMO), whose save writes nothing, the
+' In the demo version (the licence check's outcome, pVersioneDEMO), whose save writes nothing, the
 ' autosave leaves the project file untouched too.
 Public Class SalvataggioDemoTests
 

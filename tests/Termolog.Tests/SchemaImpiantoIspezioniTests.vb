@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 92 (C): the plant schema, the zone and system chooser and the unit's inspections.
+' The plant schema, the zone and system chooser and the unit's inspections.
 Public Class SchemaImpiantoIspezioniTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

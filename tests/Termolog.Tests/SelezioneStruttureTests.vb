@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 92 (B): the structures tab (ctrSELEZIONE_Strutture): the UNI precalculated abacus, the project tree's preview,
+' The structures tab (ctrSELEZIONE_Strutture): the UNI precalculated abacus, the project tree's preview,
 ' a wall copied from the project to the general archive.
 Public Class SelezioneStruttureTests
 

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 86 (C): a solar plant whose storage is missing is set up without storage, and a cooling-only tank gains heat.
+' A solar plant whose storage is missing is set up without storage, and a cooling-only tank gains heat.
 Public Class SolareAccumuloTests
 
     Private Shared Function Cartella() As String

@@ -4,7 +4,7 @@ Imports TERMOLOG.Strumenti
 Imports Termolog.VerificheDiLegge
 Imports Xunit
 
-' Issue 88 (D): the Legge 10 report's chapters as clStampaL10_sf prints them.
+' The Legge 10 report's chapters as clStampaL10_sf prints them.
 Public Class StampaL10Tests
 
     ''' <summary>Chapter 9 (the shipped template, copied to the user's Templates folder as the start steps copy it) of a

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 88 (E): reports that must come to an end and list the rows that belong to them.
+' Reports that must come to an end and list the rows that belong to them.
 Public Class StampeRigheTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

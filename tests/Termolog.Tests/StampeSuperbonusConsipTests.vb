@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Certificazione
 Imports Xunit
 
-' Issue 88 (C): the prints of the Superbonus statements and of the Consip diagnosis.
+' The prints of the Superbonus statements and of the Consip diagnosis.
 Public Class StampeSuperbonusConsipTests
 
     Private Shared Function Cartella() As String

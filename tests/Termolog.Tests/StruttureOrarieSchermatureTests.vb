@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 94 (A): the hourly engine's structures, the insert-structure dialog's shading rows, the auxiliary-power dialog.
+' The hourly engine's structures, the insert-structure dialog's shading rows, the auxiliary-power dialog.
 Public Class StruttureOrarieSchermatureTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

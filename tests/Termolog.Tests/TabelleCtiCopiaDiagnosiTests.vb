@@ -5,7 +5,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Edificio
 Imports Xunit
 
-' Issue 92 (F): the transmittance tables dialog (frmCTI) and the diagnosis copy between zones (frmDiagnosi_CopiaDa).
+' The transmittance tables dialog (frmCTI) and the diagnosis copy between zones (frmDiagnosi_CopiaDa).
 Public Class TabelleCtiCopiaDiagnosiTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

@@ -2,7 +2,7 @@ Imports System.IO
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 86 (G): cooling tables of UNI/TS 11300 read along the right axes and corners, and saved lighting details reload whole.
+' Cooling tables of UNI/TS 11300 read along the right axes and corners, and saved lighting details reload whole.
 Public Class TabelleRaffrescamentoTests
 
     Private Shared Function Cartella() As String

@@ -6,7 +6,7 @@ Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Issue 94 (G): the indirect ventilation flow dialog and the floor-on-ground editor.
+' The indirect ventilation flow dialog and the floor-on-ground editor.
 Public Class VentilazioneIndirettaPavimentoTests
 
     Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public

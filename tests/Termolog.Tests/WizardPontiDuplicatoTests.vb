@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports TERMOLOG.Archivi
 Imports Xunit
 
-' Issue 94 (E): the bridges wizard keeps a short length as typed; the archive's duplicate with no fuel chosen writes
+' The bridges wizard keeps a short length as typed; the archive's duplicate with no fuel chosen writes
 ' nothing.
 Public Class WizardPontiDuplicatoTests
 

@@ -4,7 +4,7 @@ Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' Issue 72: the Strutture ribbon's "Wizard" opens the structures wizard; what its Crea writes reaches the project's
+' The Strutture ribbon's "Wizard" opens the structures wizard; what its Crea writes reaches the project's
 ' structures list, the roof under Coperture and the window with its shutter box.
 Public Class WizardStruttureTests
 
@@ -68,7 +68,7 @@ Public Class WizardStruttureTests
         Dim serramento As New Finestra(ClGlobal.File_DB, ClGlobal.prog, ClGlobal.folderTemp)
         serramento.RetrieveFromId(ClGlobal.File_DB, Assert.Single(finestre), Nothing)
         Dim riga = Assert.Single(serramento.Finestre_Associazioni)
-        ' issue 75: the project's structures held in memory already hold the new box, so the association carries its name
+        ' The project's structures held in memory already hold the new box, so the association carries its name
         Assert.Equal("Cassonetto", riga.Descrizione)
         Assert.Equal(CInt(Finestra.E_ASSOCIAZIONE.ElementoTipo.Precalcolata), riga.Tipo)
         Assert.Equal(1.2, riga.Lunghezza, 6)
