@@ -6,7 +6,7 @@ Public Class CaricoIncendioClasseEscTests
     ' results (the Escape character made the box forget its choice, which read as class I: δq2 0.8 instead of 1.2).
     <Fact>
     Public Sub CaricoIncendio_EscNellaClasseLasciaLaScelta()
-        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_issue48_" & Guid.NewGuid().ToString("N"))).FullName
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_" & Guid.NewGuid().ToString("N"))).FullName
         Dim prototipo = TERMOLOG.Strumenti.Programma.Nome_dbAntincendio().Replace("\"c, IO.Path.DirectorySeparatorChar)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(prototipo))
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "RelazioneAntx.sdf"), prototipo, True)

@@ -28,7 +28,7 @@ Public Class NuovaPraticaSezioniTests
 
     ' The steps of the main window's NewPiano for a new case of the activity, first category.
     Private Shared Sub NuovaPratica(attività As TERMOLOG.Archivi.Antincendio.Pratica.TIPO_ATTIVITA)
-        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_issue48b_" & Guid.NewGuid().ToString("N"))).FullName
+        TERMOLOG.Archivi.ClGlobal.folderTemp = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "antincendio_" & Guid.NewGuid().ToString("N"))).FullName
         Antincendio.clPratica.Nuovo()
         TERMOLOG.Archivi.Antincendio.clArchivioAntincendio.SettaConnessioneRelazione(TERMOLOG.Archivi.ClGlobal.folderTemp)
         Antincendio.clPratica.Archivio.Pratica.SettaAttività(attività, 1)

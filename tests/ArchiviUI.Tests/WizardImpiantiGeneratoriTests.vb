@@ -36,7 +36,7 @@ Public Class WizardImpiantiGeneratoriTests
 
     ''' <summary>The open project: one zone, heating, hot water and cooling centralised as given.</summary>
     Private Shared Sub Progetto(riscaldamento As Boolean, acs As Boolean, raffrescamento As Boolean)
-        Dim d = Path.Combine(Path.GetTempPath(), "issue108g_" & Guid.NewGuid().ToString("N"))
+        Dim d = Path.Combine(Path.GetTempPath(), "wizardimpianti_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
         ClGlobal.prog = New clProgetto(d, True)
         ClGlobal.prog.IstanzaProprieta.gb_numZone = 1
