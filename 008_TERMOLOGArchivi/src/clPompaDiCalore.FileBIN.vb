@@ -375,7 +375,7 @@ Partial Public Class clPompaDiCalore
         RAFF_MONOSPLIT_INVERTER = 5
         A_velocita_singola = 6
         A_2_velocita = 7
-        ' used by 021 ctrPompaDiCalore.4.vb, ctrPompaDiCalore.8.vb
+        ' used by 021 ctrPompaDiCalore.Init.vb, ctrPompaDiCalore.Grafico.vb
         ARIA_NATURALE = 8
         RECUPERO_ARIA_ESTERNA = 9
         ACQUA_GLICOLATA = 10

@@ -151,7 +151,7 @@ Partial Public Class clProgetto
         CASA_DI_RIPOSO = 49
         ' used by ctrRelazione_Wizard.vb
         ElobSaV = 50
-        ' used by ctrZONA_2013.12.vb
+        ' used by ctrZONA_2013.Duplicare.vb
         E_NON_RESIDENZIALI = 51
         E_E0 = 52
     End Enum
@@ -197,7 +197,7 @@ Partial Public Class clProgetto
         subCategoriaProgetto_CAT_AE_UnaOPiuUtenze = 13
         subCategoriaProgetto_CAT_AE_CondominioMultiUtenze = 14
         subCategoriaProgetto_CAT_AE_AltreUtenze = 15
-        ' used by ctrZONA_2013.12.vb
+        ' used by ctrZONA_2013.Duplicare.vb
         E_SOTTORETTANGOLARITA_EDILEa207 = 16
     End Enum
 
@@ -428,7 +428,7 @@ Partial Public Class clProgetto
         DECRETO_EPE_h2_Bonus = 35
         DECRETO_EPE_h1_ter_serramenti = 36
         D_CAPACITA_REG_DM_26_06_2015 = 37
-        ' used by frmTermolog.45.vb
+        ' used by frmTermolog.Involucro3D.vb
         _20 = 20
         ' used by FrmStampaAutomatica.vb
         Decreto_SuperBonus = 38

@@ -481,7 +481,7 @@ Namespace EN_ISO_DIS_52016
             <Description("Intero edificio")> Edificio = 0
             <Description("Unità immobiliare")> UI = 1
             <Description("Zona climatizzata")> ZR = 2
-            ' used by ctrMotoreOrario_Calcolo.5.vb
+            ' used by ctrMotoreOrario_Calcolo.NewLoad.vb
             LOCALE = 3
         End Enum
         Public Enum E_CALCOLO_ORARIO
@@ -489,7 +489,7 @@ Namespace EN_ISO_DIS_52016
             IDEALE_POTENZA_INFINITA_SCHEDULE_24H
             IDEALE_POTENZA_INFINITA_SCHEDULE_REALE
             REALE
-            ' used by ctrMotoreOrario_Calcolo.3.vb
+            ' used by ctrMotoreOrario_Calcolo.Griglie.vb
             E_PARZIALE = 4
             STATICO = 5
             ORARIO_12_mesi = 6

@@ -186,7 +186,7 @@ Namespace Elementi
             ''' the value 4 and is distinct from it.
             ''' </summary>
             VENTILATORE_OLIO_COMBUSTIBILE_SENZA
-            ' used by 021 ctrGEN_Biomassa.7.vb
+            ' used by 021 ctrGEN_Biomassa.Archivio.vb
             a_giri_costanti = 4
             a_giri_variabili = 5
             modulante = 6
