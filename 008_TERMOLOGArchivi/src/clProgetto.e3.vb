@@ -1,4 +1,4 @@
-' Enums of the 2013 ventilation tables (UNI/TS 11300) that clZonaRiscaldata_11300.11 reads; members in the order the tables name them.
+' Enums of the 2013 ventilation tables (UNI/TS 11300) that clZonaRiscaldata_11300.RamificazioniUmDeum reads; members in the order the tables name them.
 Partial Public Class clProgetto
 
     Public Enum E_TIPO_COSTRUZIONE_2013

@@ -183,7 +183,7 @@ Partial Public Class frmTermolog
 #End Region
 
 #Region "DISEGNO (IG)"
-    ' Handlers that the envelope tab's drawing buttons are given (frmTermolog.20), and the codes' recount .48 calls: each runs
+    ' Handlers that the envelope tab's drawing buttons are given (frmTermolog.InitTabInvolucro), and the codes' recount .48 calls: each runs
     ' the drawing control's command of the same name.
 
     Private Sub IG_Falda_SpostaPunto(sender As Object, e As EventArgs)
@@ -604,7 +604,7 @@ Partial Public Class frmTermolog
         AvviaVideoCORSO(sender, e)
     End Sub
 
-    ''' <summary>Restores the current project's database (frmTermolog.45's RipristinaRelazione, which nothing else calls).</summary>
+    ''' <summary>Restores the current project's database (frmTermolog.Involucro3D's RipristinaRelazione, which nothing else calls).</summary>
     Private Sub btnSuperTAB_RipristinaFile_File_Click(sender As Object, e As EventArgs) Handles btnSuperTAB_RipristinaFile_File.Click
         RipristinaRelazione()
     End Sub

@@ -1,6 +1,6 @@
 ' Members of the main window that the pieces call and no piece holds (session 7, H3), written from their callers and
 ' from the neighbouring code that uses the same buttons: the snap menu of the drawing (its keys and handlers are in
-' frmTermolog.49), the plant-schema bar (its buttons and handlers are in frmTermolog.56 and frmTermolog.vb), the
+' frmTermolog.49), the plant-schema bar (its buttons and handlers are in frmTermolog.TabImpianti and frmTermolog.vb), the
 ' CENED+2.0 button of the calculation tab, the sub-menus of the asseverazione and superbonus print buttons.
 Imports DevComponents.DotNetBar
 Imports TERMOLOG.Archivi

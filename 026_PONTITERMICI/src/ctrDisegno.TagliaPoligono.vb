@@ -524,7 +524,7 @@ Partial Public Class ctrDisegno
         disegnaU
         disegnaCerchio
         LineaCostruzione
-        ' named by the drawing's mouse handlers (ctrDisegno.5, ctrDisegno.10)
+        ' named by the drawing's mouse handlers (ctrDisegno.MouseDown, ctrDisegno.Disegna)
         Snap = 34
         RigaR1 = 35
         RigaR2 = 36

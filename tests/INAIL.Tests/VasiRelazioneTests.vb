@@ -4,7 +4,7 @@ Imports Xunit
 
 Public Class VasiRelazioneTests
 
-    ' The pressure vessels page reads the values as the pages store them, with a point (P04.3 and P05 Registra):
+    ' The pressure vessels page reads the values as the pages store them, with a point (P04.Registra and P05 Registra):
     ' 1.5 bar × 100 l = 150 is category I and 2.5 bar × 100 l = 250 is II (the Italian CDbl read 15 and 25: III).
     <Fact>
     Public Sub RecipientiConDecimaliColPunto()

@@ -18,7 +18,7 @@ Namespace Solare
 
         Private p_MeseINIZIALE, p_MeseFINALE, p_GiornoINIZIALE, p_GiornoFINALE As Integer
         Private p_Temperatura_MediaAnnuale As Double
-        Private Property p_AreaSingoloPannello_DaARCHIVIO As Single ' a property: clSolare.3 reads it as p_AreaSingoloPannello_DaARCHIVIO()
+        Private Property p_AreaSingoloPannello_DaARCHIVIO As Single ' a property: clSolare.CalcoloFChart reads it as p_AreaSingoloPannello_DaARCHIVIO()
 
         'ACS (UNI TS 11300-2:2008, edifici non residenziali): the indices of the activity and star lists of the ACS form.
         Public Enum E_TIPO_ATTIVITA_ACS_2008

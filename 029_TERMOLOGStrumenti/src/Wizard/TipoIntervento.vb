@@ -28,7 +28,7 @@ Public Enum TipoIntervento
     Handicap = 20
     Professionisti = 21
     Termolog = 22
-    ' used by 021 frmTermolog.22 (the picture of the superbonus bar's "APE finale" button)
+    ' used by 021 frmTermolog.InitTabStampa (the picture of the superbonus bar's "APE finale" button)
     Riqualificazione = 23
 End Enum
 End Namespace
