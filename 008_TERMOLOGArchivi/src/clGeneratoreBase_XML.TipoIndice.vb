@@ -1,4 +1,4 @@
-' Written session 6 from the callers (021's ctrImpianto_Wizard_H): the generator kinds of the plant wizard, stored as
+' Written from the callers (021's ctrImpianto_Wizard_H): the generator kinds of the plant wizard, stored as
 ' the third "|" field of the wizard's recent-generators list; the same order as the numbers ctrImpianto_Wizard_H_New
 ' keeps (0 boiler, 1 heat pump, 2 district heating, 3 biomass).
 Partial Public Class clGeneratoreBase_XML

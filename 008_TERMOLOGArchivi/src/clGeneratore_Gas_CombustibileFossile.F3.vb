@@ -1,4 +1,4 @@
-' Written session 6 from the callers (021's ctrGEN_Combustione): the simplified-method generator type whose burner
+' Written from the callers (021's ctrGEN_Combustione): the simplified-method generator type whose burner
 ' combo index is stored as is (cmbTipoGeneratore 0, see ctrGEN_Combustione's load), and the yes/no of the F5 factor
 ' (index 0 = single-stage flame, as Elementi.Generatore stores cmbF5 for MONOSTADIO).
 Partial Public Class clGeneratore_Gas_CombustibileFossile

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Written session 6 from the caller (021's ctrLeZone_Servizio_C, which copies the pipes of one cooling system's
+''' Written from the caller (021's ctrLeZone_Servizio_C, which copies the pipes of one cooling system's
 ''' distribution to another): a copied pipe section becomes a section of its own (a new GUID) of the cooling system
 ''' guidSI, on that system's own distribution (not of a branch or a zone).
 ''' </summary>

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Climate zones as the town's ZonaClimatica_INDICE numbers them (0 = A ... 5 = F, as Comune.DaIndexAZona reads it),
-''' named by the dispersions import from Excel (written session 6 from that caller).
+''' named by the dispersions import from Excel (written from that caller).
 ''' </summary>
 Partial Public Class clEnum
 

@@ -1,4 +1,4 @@
-' Written in session 7: EsportaGraficoBilancioCoolingHeating (never called in this build) hands this chart its series
+' EsportaGraficoBilancioCoolingHeating (never called in this build) hands this chart its series
 ' as (key, (column, column, 0, title)) with the numbers 7, 2 and 3; nothing in the repo says what they select, so the
 ' chart is not drawn: the log says so and the print goes on without it.
 Partial Public Class clProgettoDinamicoPerStampa

@@ -3,7 +3,7 @@ Imports TERMOLOG.Archivi.Edificio
 Imports TERMOLOG.Archivi.Certificazione
 
 ''' <summary>
-''' The intervention control (continued, written session 7 from the other pieces): the panel shown
+''' The intervention control (continued, written from the other pieces): the panel shown
 ''' for the intervention chosen in cmbTipoIntervento, the storage tank of a replaced heating plant,
 ''' and the check of the project file chosen as the state after the intervention.
 ''' </summary>

@@ -1,4 +1,4 @@
-' Members of the envelope table that its pieces and the main window call and no piece holds (session 6): written from
+' Members of the envelope table that its pieces and the main window call and no piece holds: written from
 ' their callers, names and the neighbouring table code (rigaTab, TabellaDispersioni_AbilitaDisabilitaPulsantiInAlto_e_
 ' SelezionaDispersioneIntera, PossoDetrarre_ControlloTipologieStrutture, TabellaDispersioni_ModificaRiga).
 Imports TERMOLOG.Archivi

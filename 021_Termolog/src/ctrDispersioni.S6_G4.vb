@@ -1,4 +1,4 @@
-' Member of the envelope table that the mould verification calls and no piece holds (session 6, G4): written from its
+' Member of the envelope table that the mould verification calls and no piece holds: written from its
 ' caller (ctrAnalisiVerifiche_Muffa, which unlocks a thermal bridge's rows) and the table's columns (33 NonSostituibile,
 ' nColonneTotali the row's GUIDDispersione, as ctrDispersioni.EliminaZona saves them).
 

@@ -1,4 +1,4 @@
-' The positions of a window's association (E_ASSOCIAZIONE.Posizione) by name (session 6): numbered as this panel's own
+' The positions of a window's association (E_ASSOCIAZIONE.Posizione) by name: numbered as this panel's own
 ' length rule numbers them (0 sill, 1 other, 2 jambs, 3 whole perimeter, 4 lintel); the association keeps only the number.
 Partial Public Class ctrFinestreAssociazioni
 

@@ -1,5 +1,5 @@
 ' Photovoltaic plant editor shown in the plant tree (ctrLeZone_Centrali) and in the measures
-' (ctrConfrontaIntervento). Written session 6 from its callers: it edits the name and the state
+' (ctrConfrontaIntervento). Written from its callers: it edits the name and the state
 ' of a cl_SolareFotovoltaico of the current building, found by GUIDImpianto; the plant's design
 ' data stay in its own file (getNameFileSolare).
 Imports TERMOLOG.Archivi

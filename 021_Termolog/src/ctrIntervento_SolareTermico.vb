@@ -1,5 +1,5 @@
 ' Solar thermal plant editor shown in the plant tree (ctrLeZone_Centrali) and in the measures
-' (ctrConfrontaIntervento). Written session 6 from its callers: it edits the name and the services
+' (ctrConfrontaIntervento). Written from its callers: it edits the name and the services
 ' (heating / hot water) of a cl_SolareTermico of the current building, found by GUIDImpianto.
 Imports TERMOLOG.Archivi
 Imports TERMOLOG.Archivi.Certificazione

@@ -1,7 +1,7 @@
 Partial Public Class ctrPompaDiCalore
 
     ''' <summary>
-    ''' The category of the generator being edited (written session 6 from the fuel archive's click): 2 is the
+    ''' The category of the generator being edited (written from the fuel archive's click): 2 is the
     ''' compression heat pump (E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE), else absorption.
     ''' </summary>
     Private ReadOnly Property TipoGeneratore As Integer

@@ -1,4 +1,4 @@
-' Session 6 (F6b): written from the report wizard's calls (ctrRelazione_Wizard adds it, docked, as its last page):
+' Written from the report wizard's calls (ctrRelazione_Wizard adds it, docked, as its last page):
 ' a plain closing page.
 Public Class ctrRelazione_Fine
     Inherits System.Windows.Forms.UserControl

@@ -1,4 +1,4 @@
-' Session 6 (F6b): written from the report wizard's calls (ctrRelazione_Wizard adds it, docked, as the page between
+' Written from the report wizard's calls (ctrRelazione_Wizard adds it, docked, as the page between
 ' the selection and the structures): a plain page that says what comes next.
 Public Class ctrRelazione_Intermezzo1
     Inherits System.Windows.Forms.UserControl

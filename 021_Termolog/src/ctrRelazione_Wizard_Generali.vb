@@ -1,6 +1,6 @@
 Imports TERMOLOG.Archivi.ClGlobal
 
-' Session 6 (F6b): written from the report wizard's calls: the general data page (year of construction, cadastral
+' Written from the report wizard's calls: the general data page (year of construction, cadastral
 ' data, survey date and number, cover image) kept in prog.Wizard like the wizard's other pages.
 Public Class ctrRelazione_Wizard_Generali
     Inherits System.Windows.Forms.UserControl

@@ -1,6 +1,6 @@
 Imports TERMOLOG.Archivi.ClGlobal
 
-' Session 6 (F6b): written from the report wizard's calls: the zone page (floor area and net height, kept in
+' Written from the report wizard's calls: the zone page (floor area and net height, kept in
 ' prog.Wizard, that the unheated-spaces page reads). bloccaSbloccaRigaPareti locks the height when the drawing
 ' has given the walls.
 Public Class ctrRelazione_Wizard_Zona

@@ -1,4 +1,4 @@
-' Written session 6 from its callers (ctrGestioneGeneratori, ctrConfrontaIntervento): the dialog that edits one storage
+' Written from its callers (ctrGestioneGeneratori, ctrConfrontaIntervento): the dialog that edits one storage
 ' tank of the current building, given by its position in Accumuli (idAccumulo), with the plant panel's tank editor
 ' (ctrIMPIANTO_AccumuloRisc); OK registers the tank and closes with DialogResult.OK.
 Imports TERMOLOG.Archivi

@@ -1,6 +1,6 @@
 ' Dialog that places a Pannello solare termico panel drawn in the graphic input (ctrDispersioni.Ig1Modifica/.UsoElencoGenerico): the plant's own panel
 ' (ctrIntervento_SolareTermico, its name and data) with the tilt and azimuth of the drawn surface and the area the drawing makes
-' available. OK saves the plant through the panel and leaves GUID_SolareTermico on it. Written session 6 (G1) from its callers.
+' available. OK saves the plant through the panel and leaves GUID_SolareTermico on it. Written from its callers.
 Public Class frmInserisciPannelloSolare
     Inherits Form
 

@@ -1,4 +1,4 @@
-' A member of the structure dialog that the envelope table calls and no piece holds (session 6), written from its callers.
+' A member of the structure dialog that the envelope table calls and no piece holds, written from its callers.
 Partial Public Class frmInserisciStruttura
 
     ''' <summary>

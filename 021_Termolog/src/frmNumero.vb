@@ -1,4 +1,4 @@
-' The window that asks how many copies to make (frmTermolog.StampeEdificioUI, duplicating a housing unit): written session 7, as the
+' The window that asks how many copies to make (frmTermolog.StampeEdificioUI, duplicating a housing unit): written, as the
 ' plainest working form, from its caller: a whole number, read back as Numero after OK.
 Public Class frmNumero
     Inherits System.Windows.Forms.Form

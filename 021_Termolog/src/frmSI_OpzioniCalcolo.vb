@@ -1,4 +1,4 @@
-' The window of the plant tab's "Opzioni generali" button (frmTermolog.TabImpianti): written session 7, as the plainest working
+' The window of the plant tab's "Opzioni generali" button (frmTermolog.TabImpianti): written, as the plainest working
 ' form, from its caller and the options panel that exists for it (ctrIMPIANTO_Opzioni_GENERALI: generation calculation
 ' method, multivalent optimisation, primary-energy conversion factors of the current project).
 Imports TERMOLOG.Archivi

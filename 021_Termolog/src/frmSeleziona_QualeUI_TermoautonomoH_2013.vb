@@ -1,5 +1,5 @@
 ' The window that asks which housing unit's certificate to work on when the building has independent heating and more
-' than one unit (frmTermolog.12, Relazione_Scegli_Certificazione_2013): written session 7, as the plainest working form,
+' than one unit (frmTermolog.12, Relazione_Scegli_Certificazione_2013): written, as the plainest working form,
 ' from its caller: the building's units listed by name, the chosen one's GUID read back as GUID_UI after OK.
 Public Class frmSeleziona_QualeUI_TermoautonomoH_2013
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,4 @@
-' Members of the main window that the pieces call and no piece holds (session 6): written from their callers, their
+' Members of the main window that the pieces call and no piece holds: written from their callers, their
 ' names and the neighbouring code that does the same for sibling jobs (IO_ApriRelazione, IO_Chiudi, InitTAB_Zone,
 ' SI_Elimina, the contact import of the plant program).
 Imports System.IO

@@ -1,4 +1,4 @@
-' Members of the main window that the pieces call and no piece holds (session 6, G1): the export handlers of the
+' Members of the main window that the pieces call and no piece holds: the export handlers of the
 ' ribbon's "Esportare" menus, written from their callers (frmTermolog.StampaDocumento's choice through EsportaCENED: OK = CEER,
 ' Yes = CENED+2.0) and the export code that exists (ClCENED_Plus_2_0.EsportaAPE).
 Imports TERMOLOG.Archivi

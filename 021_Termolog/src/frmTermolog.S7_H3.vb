@@ -1,4 +1,4 @@
-' Members of the main window that the pieces call and no piece holds (session 7, H3), written from their callers and
+' Members of the main window that the pieces call and no piece holds, written from their callers and
 ' from the neighbouring code that uses the same buttons: the snap menu of the drawing (its keys and handlers are in
 ' frmTermolog.49), the plant-schema bar (its buttons and handlers are in frmTermolog.TabImpianti and frmTermolog.vb), the
 ' CENED+2.0 button of the calculation tab, the sub-menus of the asseverazione and superbonus print buttons.
@@ -167,7 +167,7 @@ Partial Public Class frmTermolog
     ''' <summary>
     ''' Called once at start-up, after the file named on the command line is opened (or not). Neither the call nor any
     ''' other code of the program says what "fictitious" contact it should make, for whom or where, so it makes none:
-    ''' start-up goes on as when there is nothing to add. (Left so in session 7; see the report.)
+    ''' start-up goes on as when there is nothing to add.
     ''' </summary>
     Private Sub creaAnagraficaFittizia()
     End Sub

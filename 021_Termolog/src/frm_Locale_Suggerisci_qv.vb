@@ -1,4 +1,4 @@
-' Written session 6 from its caller (ctrLOCALE_CARICOESTIVO): the dialog that asks the room's outdoor air changes per
+' Written from its caller (ctrLOCALE_CARICOESTIVO): the dialog that asks the room's outdoor air changes per
 ' hour (txtRicambiAria, 0.5 to start, the minimum the winter panel proposes for dwellings); the caller multiplies
 ' them by the room's net volume.
 Public Class frm_Locale_Suggerisci_qv

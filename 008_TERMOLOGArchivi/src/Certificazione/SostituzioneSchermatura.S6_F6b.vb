@@ -1,6 +1,6 @@
 Namespace Certificazione
 
-    ' Session 6 (F6b): the names the reports give to the values of TipoSchermatura, PosizioneTenda
+    ' The names the reports give to the values of TipoSchermatura, PosizioneTenda
     ' and PosizioneSchermatura (numbers as the class's comments and SchermatureMobili_Interna read them).
     Partial Public Class SostituzioneSchermatura
 

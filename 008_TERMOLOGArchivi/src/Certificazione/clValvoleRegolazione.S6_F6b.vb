@@ -1,6 +1,6 @@
 Namespace Certificazione
 
-    ' Session 6 (F6b): the codes of cmbTipoRegolazione and cmbCaratteristicheRegolazione as the reports name
+    ' The codes of cmbTipoRegolazione and cmbCaratteristicheRegolazione as the reports name
     ' them (the same numbers the superbonus report and the valves' combo boxes use).
     Partial Public Class clValvoleRegolazione
 

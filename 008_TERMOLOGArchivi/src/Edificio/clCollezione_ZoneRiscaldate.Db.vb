@@ -6,7 +6,7 @@ Namespace Edificio
     Partial Public Class clCollezione_ZoneRiscaldate
 
         ''' <summary>
-        ''' Written session 6 from the callers (021's ctrLeZone, frmTermolog): the number of heated zones (or, with
+        ''' Written from the callers (021's ctrLeZone, frmTermolog): the number of heated zones (or, with
         ''' nonRiscaldate, of unheated zones) in the report database nomeDB; an empty nomeDB is the current project's.
         ''' </summary>
         Public Shared Function ContaZoneRiscaldate(ByVal nomeDB As String, ByVal nonRiscaldate As Boolean) As Integer
@@ -23,7 +23,7 @@ Namespace Edificio
         End Function
 
         ''' <summary>
-        ''' Written session 6 from the caller (021's ctrLeZone): records which zones the zone tree shows collapsed
+        ''' Written from the caller (021's ctrLeZone): records which zones the zone tree shows collapsed
         ''' (the ids in idZoneChiuse) and which open (all the others) in the report database nomeDB.
         ''' </summary>
         Public Shared Sub AggiornaAperteChiuse(ByVal nomeDB As String, ByVal idZoneChiuse As List(Of Integer))
@@ -41,7 +41,7 @@ Namespace Edificio
         End Sub
 
         ''' <summary>
-        ''' Written session 6 from the caller (021's ctrHOME_DatiGenerali): gives zone idZona, or every zone when idZona
+        ''' Written from the caller (021's ctrHOME_DatiGenerali): gives zone idZona, or every zone when idZona
         ''' is 0, the building's new use class in the report database nomeDB.
         ''' </summary>
         Public Shared Sub CambiaDestinazioneDUso(ByVal nomeDB As String, ByVal classificazione As clProgetto.E_CLASSIFICAZIONE, ByVal idZona As Integer)
@@ -55,7 +55,7 @@ Namespace Edificio
         End Sub
 
         ''' <summary>
-        ''' Written session 6 from the caller (021's ctrLeZone, the import of zones and rooms from a file): writes a new
+        ''' Written from the caller (021's ctrLeZone, the import of zones and rooms from a file): writes a new
         ''' room of zone idZona into the current project's report database, with its name, net area, net volume and
         ''' net height, and returns its id.
         ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Data.SqlServerCe
 Namespace Edificio
 
     ''' <summary>
-    ''' Written session 7 (round 2) from the callers (021's ctrZONA_2013 room and zone saves, frmTermolog's tab
+    ''' Written from the callers (021's ctrZONA_2013 room and zone saves, frmTermolog's tab
     ''' changes and calculation, clDatabase.ArmonizzaImpianti) and from the zone-level ventilation the zone panel
     ''' stores: with boolVentilazione_DiZona the zone keeps its ventilation services in VentilazioneGenerale (the
     ''' XML of a clLocale_Ventilazione_Collezione_Servizio, as CalcolaVentilazioneConfronta and ctrTabConfronta use

@@ -1,7 +1,7 @@
 Namespace Edificio
 
     ''' <summary>
-    ''' Written session 6 from the caller (021's ctrLOCALE_CARICOINVERNALE): the room's height above ground
+    ''' Written from the caller (021's ctrLOCALE_CARICOINVERNALE): the room's height above ground
     ''' (cmbHLocaleSopraTerreno), numbered as the room panel's combo lists it: 0-10 m, over 10-30 m, over 30 m.
     ''' </summary>
     Partial Public Class clLocale_11300

@@ -4,7 +4,7 @@ Partial Public Class clZonaRiscaldata_11300
 
     ''' <summary>
     ''' The zone's subclassification as the index of the subclassification combo (named by 021's zone panel; written
-    ''' session 6 on SubClassificazione_DaEnum_aIndex).
+    ''' on SubClassificazione_DaEnum_aIndex).
     ''' </summary>
     Public ReadOnly Property SubClassificazioneIndex As Integer
         Get

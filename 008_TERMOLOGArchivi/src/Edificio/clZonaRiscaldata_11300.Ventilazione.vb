@@ -1,7 +1,7 @@
 Namespace Edificio
 
     ''' <summary>
-    ''' Written session 6 from the callers (021's ctrLOCALE_CARICOINVERNALE): the choices of the zone's winter-design
+    ''' Written from the callers (021's ctrLOCALE_CARICOINVERNALE): the choices of the zone's winter-design
     ''' combos the room's air-change values are proposed from, numbered as the combos list them (ctrZONA_2013,
     ''' ctrLOCALE_CARICOINVERNALE).
     ''' </summary>
@@ -37,7 +37,7 @@ Namespace Edificio
     End Class
 
     ''' <summary>
-    ''' Written session 6 from the caller (021's ctrLOCALE_CARICOINVERNALE): the room's use (clLocale_11300.cmbTipologia),
+    ''' Written from the caller (021's ctrLOCALE_CARICOINVERNALE): the room's use (clLocale_11300.cmbTipologia),
     ''' numbered as the room panel's combo lists them.
     ''' </summary>
     Public Enum enumTipologiaLocale

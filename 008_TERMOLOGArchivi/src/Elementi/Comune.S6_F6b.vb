@@ -1,5 +1,5 @@
 Namespace Elementi
-    ' Session 6 (F6b): the municipality's flags for the tax-deduction reports (columns Montano and
+    ' The municipality's flags for the tax-deduction reports (columns Montano and
     ' Infrazione of the Comune table) and its summer design temperature of the 1994 data (column TMax).
     Partial Public Class Comune
         Public Property Montano As Boolean

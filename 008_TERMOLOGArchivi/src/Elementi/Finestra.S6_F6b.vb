@@ -1,5 +1,5 @@
 Namespace Elementi
-    ' Session 6 (F6b): Posizione of an association (E_ASSOCIAZIONE.Posizione) as the report wizard's windows name it:
+    ' Posizione of an association (E_ASSOCIAZIONE.Posizione) as the report wizard's windows name it:
     ' the window page stores 0 for the wall under the window and 1 for the roller-shutter box, the wizard names them
     ' SUPERIORE and INFERIORE (the window's side of the structure); CENTRALE is the bridge along the whole perimeter.
     Partial Public Class Finestra

@@ -1,6 +1,6 @@
 Namespace Elementi
     ''' <summary>
-    ''' Written session 6 from the callers (021's frm_Categoria_Funzionamento_Generatore): the generators of the loaded
+    ''' Written from the callers (021's frm_Categoria_Funzionamento_Generatore): the generators of the loaded
     ''' archive that a plant can take, one kind at a time, for the new-generator combos (and frmIbrido's reversible heat pumps). Every query keeps only visible
     ''' ones when asked (soloVisibili), only favourites when asked (soloPreferiti), and drops a generator whose nonzero
     ''' rated power falls outside ValoreMin..ValoreMax (kW; a rated power of 0 always passes).

@@ -3,7 +3,7 @@ Imports System.Xml.Serialization
 Namespace CENED20
 
     ''' <summary>
-    ''' The CENED engine's logs kept for one unit (written session 6 from its callers): primary energy per
+    ''' The CENED engine's logs kept for one unit (written from its callers): primary energy per
     ''' carrier, the reference building's plant and APE indices. SalvaDati_Cened reads them from the copied
     ''' logs folder (the CSV files each log class names) and saves them in the project's temporary folder;
     ''' Carica reads the saved copy back.
