@@ -1,5 +1,5 @@
 ' Comune's flags of the municipality table (columns EventoSismico, Montano, Infrazione, Biomassa) read from the general
-' archive and written into the report's own copy of the row (Montano/SoggettoAdInfrazione: Comune.S6_F6b.vb): the main window's check on opening a report
+' archive and written into the report's own copy of the row (Montano/SoggettoAdInfrazione: Comune.MontanoInfrazione.vb): the main window's check on opening a report
 ' (021 frmTermolog.ApriRelazione) calls these to bring the report in line with the archive.
 Imports System.Data.SqlServerCe
 Imports TERMOLOG.Archivi.ArchivioGenerale
