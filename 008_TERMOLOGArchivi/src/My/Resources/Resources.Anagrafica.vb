@@ -76,7 +76,7 @@ Namespace My.Resources
                 Return ResourceManager.GetString("Societa", resourceCulture)
             End Get
         End Property
-        ' an image of the help panel ctrAiuto (blank placeholder in Resources.resx; faq_aiuto is declared in Resources.6)
+        ' an image of the help panel ctrAiuto (blank placeholder in Resources.resx; faq_aiuto is declared in Resources.Emissioni_Gennaio.Designer.vb)
         Public ReadOnly Property aria_16() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("aria_16", resourceCulture)
