@@ -1,6 +1,6 @@
 Namespace My
 
-    ' The window state of the hourly results window (frmMotoreOrario_Risultati binds it; written from that designer).
+    ' The window state of the hourly results window (frmMotoreOrario_Risultati binds it).
     Partial Friend NotInheritable Class MySettings
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
