@@ -18,6 +18,23 @@ Public Class FinestraPulsantiTests
         Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nome, Tutti).GetValue(o))
     End Function
 
+    ' The main window shown. Its first Shown takes the test runner's argument (the tests' dll, a file that exists) for a
+    ' file to open while a project is open, and says so in a message box: answered here, as the user answers it.
+    Friend Shared Sub Mostra(f As Windows.Forms.Form)
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each m In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).Where(Function(x) x.GetType.Name = "MessageBoxForm").ToList()
+                                   m.BeginInvoke(New Action(AddressOf m.Close))
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            f.Show()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
     ' The main window as the program starts it (My.Forms' default instance), with a new report made from the shipped
     ' empty one, as the start makes it.
     Friend Shared Function FinestraConNuovoProgetto() As Termolog.frmTermolog

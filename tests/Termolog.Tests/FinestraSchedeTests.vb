@@ -74,6 +74,18 @@ Public Class FinestraSchedeTests
         Assert.Equal(5, barra.Controls.Count)
     End Sub
 
+    ' The structures tab's archive tree read again from the archive just copied in, as the tab reads it when the archive
+    ' changes (the tests share the main window, whose tree may hold an archive read before, or read while it was being
+    ' replaced), once its four background loads have ended.
+    Friend Shared Function ArchivioRiletto(s As Object) As DevComponents.AdvTree.AdvTree
+        s.AggiornaArchivioGenerale()
+        Dim fine = Date.Now.AddSeconds(30)
+        Do While {"WorkerOpache", "WorkerSerr", "WorkerPonti", "WorkerPrecal"}.Any(Function(w) CType(Campo(s, w), System.ComponentModel.BackgroundWorker).IsBusy) AndAlso Date.Now < fine
+            Application.DoEvents() ' the archive tree is filled when its background loads end
+        Loop
+        Return CType(Campo(s, "trvStruA"), DevComponents.AdvTree.AdvTree)
+    End Function
+
     ' The structures tab: a wall of the archive added to the project (its context menu's first item) shows in the
     ' project's list under the walls; the empty groups are hidden and stay in the list, in their place.
     <Fact> Sub La_parete_aggiunta_dall_archivio_si_vede_nella_relazione()
@@ -83,11 +95,7 @@ Public Class FinestraSchedeTests
         Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
         Campo(f, "newTabStrutture").RaiseClick()
         Dim s = Campo(f, "SelezioneStrutture")
-        Dim archivio = CType(Campo(s, "trvStruA"), DevComponents.AdvTree.AdvTree)
-        Dim fine = Date.Now.AddSeconds(30)
-        Do While archivio.FindNodeByText("Parete in mattoni pieni isolata") Is Nothing AndAlso Date.Now < fine
-            Application.DoEvents() ' the archive tree is filled when its background loads end
-        Loop
+        Dim archivio = ArchivioRiletto(s)
         archivio.SelectedNode = archivio.FindNodeByText("Parete in mattoni pieni isolata")
         CType(Campo(s, "ContextMenuStrip1"), ContextMenuStrip).Tag = "A"
         CType(Campo(s, "TrasferisciToolStripMenuItem"), ToolStripMenuItem).PerformClick()

@@ -33,7 +33,7 @@ Public Class NuoveBolletteTests
                                Next
                            End Sub
         Dim bollette As DIAGNOSI.clBollette
-        f.Show()
+        FinestraPulsantiTests.Mostra(f)
         t.Start()
         Try
             Campo(f, "NewTABBolletteN").RaiseClick(DevComponents.DotNetBar.eEventSource.Code)

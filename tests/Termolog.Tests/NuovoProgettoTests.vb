@@ -68,7 +68,7 @@ Public Class NuovoProgettoTests
     <Fact> Sub Le_bollette_della_scheda_sono_quelle_dell_energy_gap()
         Dim f = FinestraPulsantiTests.FinestraConNuovoProgetto()
         Dim bollette As DIAGNOSI.clBollette
-        f.Show()
+        FinestraPulsantiTests.Mostra(f)
         Try
             Campo(f, "NewTABBolletteN").RaiseClick(DevComponents.DotNetBar.eEventSource.Code)
             bollette = CType(Campo(Campo(Campo(f, "ctrBollette1"), "CtrBollette1"), "Bollette"), DIAGNOSI.clBollette)

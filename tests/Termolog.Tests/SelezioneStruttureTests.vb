@@ -80,11 +80,7 @@ Public Class SelezioneStruttureTests
         Dim trasferisci = CType(Campo(s, "TrasferisciToolStripMenuItem"), ToolStripMenuItem)
 
         ' the archive's wall brought into the project, renamed there, with its own boundary conditions
-        Dim alberoArchivio = CType(Campo(s, "trvStruA"), DevComponents.AdvTree.AdvTree)
-        Dim fine = Date.Now.AddSeconds(30)
-        Do While alberoArchivio.FindNodeByText("Parete in mattoni pieni isolata") Is Nothing AndAlso Date.Now < fine
-            Application.DoEvents()
-        Loop
+        Dim alberoArchivio = FinestraSchedeTests.ArchivioRiletto(s)
         alberoArchivio.SelectedNode = alberoArchivio.FindNodeByText("Parete in mattoni pieni isolata")
         menu.Tag = "A"
         trasferisci.PerformClick()

@@ -97,11 +97,7 @@ Public Class VetroFinestraTests
     <Fact> Sub Copia_spunta_l_archivio_e_la_spunta_resta()
         Dim f = NuovoProgetto()
         Campo(f, "newTabStrutture").RaiseClick()
-        Dim archivio = CType(Campo(Campo(f, "SelezioneStrutture"), "trvStruA"), DevComponents.AdvTree.AdvTree)
-        Dim fine = Date.Now.AddSeconds(30)
-        Do While archivio.FindNodeByText("Parete in mattoni pieni isolata") Is Nothing AndAlso Date.Now < fine
-            Application.DoEvents() ' the archive tree is filled when its background loads end
-        Loop
+        Dim archivio = FinestraSchedeTests.ArchivioRiletto(Campo(f, "SelezioneStrutture"))
         CType(Campo(f, "chkStrutture_Copia"), DevComponents.DotNetBar.CheckBoxItem).Checked = True
 
         Assert.True(archivio.FindNodeByName("---").Checked)
