@@ -116,6 +116,7 @@ Public Class ArchiviUITests
         ' the wizard runs on the open project and its building, with the program's archive of generators
         Dim d = Path.Combine(Path.GetTempPath(), "archui_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
+        ClGlobal.folderTemp = d
         ClGlobal.prog = New clProgetto(d, True)
         ClGlobal.prog.IstanzaProprieta.gb_numZone = 1 ' a building of one zone: the plant serves it
         ClGlobal.edificio = New Edificio.Edificio(True)
