@@ -11,7 +11,14 @@ Public Class ArchivioPannelliZoomTests
     Public Sub OKDellArchivioRestituisceIlPannelloScelto()
         Using f As New frmView(ctrAlberoPannelli.ETIPOSTRUTTURA.PANNELLOSOLARE, IO.Path.GetTempPath(), True)
             f.Show()
-            Application.DoEvents()
+            ' the tree lists the archive's panels once their load in the background has ended (a tree still loading took
+            ' no selection)
+            Const NP = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim lista = GetType(frmView).GetField("ctrSel", NP).GetValue(f)
+            Dim carica = CType(GetType(ctrAlberoPannelli).GetProperty("BackgroundWorker1", NP).GetValue(lista), System.ComponentModel.BackgroundWorker)
+            Do
+                Application.DoEvents()
+            Loop While carica.IsBusy
             ' a brand of the archive and its panel, as the tree lists them
             Dim albero = CType(f.Controls.Find("AdvTree1", True).Single(), DevComponents.AdvTree.AdvTree)
             Dim marca As New DevComponents.AdvTree.Node("Marca") With {.Tag = 1}
