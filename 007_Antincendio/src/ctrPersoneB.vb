@@ -212,7 +212,7 @@ Public Class ctrPersoneB
             Progettista_codiceMI.Text = String.Empty
 
             Progettista_indirizzoUfficio.Text = nuovaAnag.indirizzo_studio
-            Progettista_civicoUfficio.Text = nuovaAnag.citta_studio
+            Progettista_civicoUfficio.Text = nuovaAnag.CivicoStudio
             Progettista_CAPUfficio.Text = nuovaAnag.cap_studio
             ' Comune_Studio must be set on the record, because it is dereferenced without a check.
             Progettista_comuneUfficio.Text = nuovaAnag.Comune_Studio.Nome
@@ -272,7 +272,7 @@ Public Class ctrPersoneB
                     Progettista_codiceMI.Text = String.Empty
 
                     Progettista_indirizzoUfficio.Text = p.indirizzo_studio
-                    Progettista_civicoUfficio.Text = p.citta_studio
+                    Progettista_civicoUfficio.Text = p.CivicoStudio
                     Progettista_CAPUfficio.Text = p.cap_studio
                     ' As in caricaAnagraficaSottoscritto, a person without Comune_Studio would
                     ' throw here.
@@ -305,7 +305,7 @@ Public Class ctrPersoneB
                     Progettista_codiceMI.Text = String.Empty
 
                     Progettista_indirizzoUfficio.Text = p.indirizzo_studio
-                    Progettista_civicoUfficio.Text = p.citta_studio
+                    Progettista_civicoUfficio.Text = p.CivicoStudio
                     Progettista_CAPUfficio.Text = p.cap_studio
                     Progettista_comuneUfficio.Text = p.Comune_Studio.Nome
                     Progettista_provinciaUfficio.Text = p.Comune_Studio.Provincia
