@@ -15,7 +15,7 @@ Public Class ctr74_Sezione_4_3_6
     Protected Overrides Sub Init_Controllo()
         MyBase.Init_Controllo()
 
-        Me.chkSerrande = New CompilaCheckBox
+        Me.chkSerrande = New CompilaCheckBox(False)
         Me.chkSerrande.Testo = "Presenza serrande tagliafuoco"
 
         Me.derogaSerrande = New ctrDeroga

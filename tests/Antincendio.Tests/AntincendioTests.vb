@@ -400,6 +400,22 @@ Public Class PraticaAntincendioTests
         End Using
     End Sub
 
+    ' Page 4.3.6 of a 74 case answered "no fire dampers": the waiver of its item 1 opens to be filled in, as on pages
+    ' 4.1.2 and 4.2.6 (the answer opened nothing, so the waiver could never be entered).
+    <Fact>
+    Public Sub Pagina74_4_3_6_SenzaSerrandeApreLaDeroga()
+        Dim pagina = PaginaSezione74("4.3.6", Sub(p) p.PortataImpianto = 350)
+        Using f As New Form With {.Size = New Size(1200, 800)}
+            f.Controls.Add(pagina.Item1)
+            f.Show()
+            pagina.Item1.New_Load(pagina.Item2)
+            Dim righe = pagina.Item1.Controls.Find("tbl", True)(0).Controls
+            righe.OfType(Of Antincendio.CompilaCheckBox)().Single().Checked = False
+            Assert.True(righe.OfType(Of Antincendio.ctrDeroga)().Single().Visible)
+            f.Close()
+        End Using
+    End Sub
+
     ' PIN 2.4 of a new case printed before its dates are entered: the project and declaration dates stay blank (they
     ' printed 01/01/0001).
     <Fact>
