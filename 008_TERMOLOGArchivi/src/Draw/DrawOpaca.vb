@@ -271,7 +271,7 @@ Public Class DrawOpaca
                     ' override per Ghost
                     If Me.Ghost Then coloreFill = Drawing.Color.White : Me.Colore = coloreFill
                     If Me.OverRideColor Then coloreFill = Me.Colore
-                    If Me.EvidenzaStratoNumero And i = 1 Then coloreFill = Drawing.Color.RoyalBlue
+                    If Me.EvidenzaStratoNumero And i = Me.EvidenzaStratoNumero Then coloreFill = Drawing.Color.RoyalBlue
 
                     ' override per linea contorno
                     Dim colorelinea As Color = Drawing.Color.FromArgb(m.ColoreLinea)
@@ -548,7 +548,7 @@ Public Class DrawOpaca
                     Dim colorelinea As Color = Drawing.Color.FromArgb(m.ColoreLinea)
                     If Me.OverRideColor Or Me.Ghost Then colorelinea = Drawing.Color.Silver
 
-                    If Me.EvidenzaStratoNumero And i = 1 Then coloreFill = Drawing.Color.RoyalBlue
+                    If Me.EvidenzaStratoNumero And i = Me.EvidenzaStratoNumero Then coloreFill = Drawing.Color.RoyalBlue
                     If m.TipoFill = 8 Then
                         Me.Filler(Contesto, m.Simbolo, colorelinea, x, y, xx2, m.Spessore * Scala, coloreFill)
                     Else

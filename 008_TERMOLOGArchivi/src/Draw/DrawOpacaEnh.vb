@@ -240,9 +240,9 @@ Public Class DrawOpacaEnh
                         scuro = Colore
                     End If
 
-                    ' This runs after the overrides. Whenever any layer is highlighted, the first
-                    ' layer is RoyalBlue, whatever Ghost or OverRideColor say.
-                    If EvidenzaStratoNumero <> 0 And id = 1 Then scuro = Color.RoyalBlue
+                    ' This runs after the overrides. The highlighted layer is RoyalBlue, whatever
+                    ' Ghost or OverRideColor say.
+                    If EvidenzaStratoNumero <> 0 And id = EvidenzaStratoNumero Then scuro = Color.RoyalBlue
                     Dim chiaro As Color = Color.FromArgb(Stratotto.ColoreLinea)
                     If OverRideColor Or Ghost Then chiaro = Color.Silver
 
@@ -516,8 +516,8 @@ Public Class DrawOpacaEnh
                     Dim scuro As Color = Color.White
                     scuro = Color.FromArgb(Stratotto.ColoreFill)
                     ' Same colour rules as the side-by-side loop: alpha is forced to 255, Ghost
-                    ' whitens the fill and overwrites Colore, and highlighting turns the first
-                    ' layer RoyalBlue.
+                    ' whitens the fill and overwrites Colore, and the highlighted layer turns
+                    ' RoyalBlue.
                     scuro = Color.FromArgb(255, scuro.R, scuro.G, scuro.B)
 
 
@@ -533,7 +533,7 @@ Public Class DrawOpacaEnh
                     Dim chiaro As Color = Color.FromArgb(Stratotto.ColoreLinea)
                     If OverRideColor Or Ghost Then chiaro = Color.Silver
 
-                    If EvidenzaStratoNumero <> 0 And id = 1 Then scuro = Color.RoyalBlue
+                    If EvidenzaStratoNumero <> 0 And id = EvidenzaStratoNumero Then scuro = Color.RoyalBlue
                     If Stratotto.TipoFill = 8 Then
                         Filler(Contesto, Stratotto.Simbolo, chiaro, OxI, OyI, dim1, Stratotto.Spessore * ScalaX, scuro)
                     Else
@@ -967,7 +967,7 @@ Public Class DrawOpacaEnh
                         scuro = Colore
                     End If
 
-                    If EvidenzaStratoNumero <> 0 And id = 1 Then scuro = Color.RoyalBlue
+                    If EvidenzaStratoNumero <> 0 And id = EvidenzaStratoNumero Then scuro = Color.RoyalBlue
                     Dim chiaro As Color = Color.FromArgb(Stratotto.ColoreLinea)
                     If OverRideColor Or Ghost Then chiaro = Color.Silver
 
@@ -1210,7 +1210,7 @@ Public Class DrawOpacaEnh
                     Dim chiaro As Color = Color.FromArgb(Stratotto.ColoreLinea)
                     If OverRideColor Or Ghost Then chiaro = Color.Silver
 
-                    If EvidenzaStratoNumero <> 0 And id = 1 Then scuro = Color.RoyalBlue
+                    If EvidenzaStratoNumero <> 0 And id = EvidenzaStratoNumero Then scuro = Color.RoyalBlue
                     If Stratotto.TipoFill = 8 Then
                         Filler(Contesto, Stratotto.Simbolo, chiaro, OxI, OyI, dim1, Stratotto.Spessore * ScalaX, scuro)
                     Else
