@@ -2179,6 +2179,11 @@ Public Class OpacaPerStampa
                         drawPress.Strati(drawPress.Strati.Count - 1).Nome = pDisegnoOpaca.Materiali(j).Nome & vbCrLf & "s=" & pDisegnoOpaca.Materiali(j).Spessore & " mm"
 
                     Next
+                    pStrInt = New TERMOLOG.Archivi.Draw.DrawPressione.Strato
+                    pStrInt.PressioneVapore = pVerificaDiGlaser.PressioneVaporeStrato(i, 0)
+                    pStrInt.PressioneSaturazione = pVerificaDiGlaser.PressioneSaturazioneStrato(i, 0)
+                    pStrInt.SpessoreInmm = 0
+                    drawPress.Strati.Add(pStrInt)
                 Else
 
 
