@@ -88,10 +88,10 @@ Namespace DIAGNOSI
             reader.ReadStartElement("Bolletta")
 
             GUID = reader.ReadElementString("GUID")
-            ' Dates are written in UTC mode and read back as local time, so a local date
-            ' round-trips.
-            Dal = XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Local)
-            Al = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Local)
+            ' Dates are written and read as they are, with no zone, so a date round-trips on any
+            ' machine. Files saved before carry a "Z", which is ignored.
+            Dal = XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Unspecified)
+            Al = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Unspecified)
 
             If reader.Name = "bi" Then
                 FasciaBiOraria = reader.ReadElementString("bi")
@@ -165,8 +165,8 @@ Namespace DIAGNOSI
 
         writer.WriteElementString("GUID", GUID)
 
-        writer.WriteElementString("Dal", XmlConvert.ToString(Dal, XmlDateTimeSerializationMode.Utc))
-        writer.WriteElementString("Al", XmlConvert.ToString(Al, XmlDateTimeSerializationMode.Utc))
+        writer.WriteElementString("Dal", XmlConvert.ToString(Dal, XmlDateTimeSerializationMode.Unspecified))
+        writer.WriteElementString("Al", XmlConvert.ToString(Al, XmlDateTimeSerializationMode.Unspecified))
         ' The Boolean is written as its text "True". ReadXml converts that text back, and treats
         ' an absent element as False.
         If FasciaBiOraria Then writer.WriteElementString("bi", FasciaBiOraria)

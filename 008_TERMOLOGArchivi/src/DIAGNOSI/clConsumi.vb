@@ -483,10 +483,10 @@ Namespace DIAGNOSI
             If reader.Name = "Consumo" Then
                 reader.ReadStartElement("Consumo")
                 pGUID = reader.ReadElementString("GUID")
-                ' Dates are written in UTC mode and read back as local time, so a local date
-                ' round-trips.
-                pDal = (XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Local))
-                pAl = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Local)
+                ' Dates are written and read as they are, with no zone, so a date round-trips on any
+                ' machine. Files saved before carry a "Z", which is ignored.
+                pDal = (XmlConvert.ToDateTime(reader.ReadElementString("Dal"), XmlDateTimeSerializationMode.Unspecified))
+                pAl = XmlConvert.ToDateTime(reader.ReadElementString("Al"), XmlDateTimeSerializationMode.Unspecified)
                 pRiferimento = reader.ReadElementString("Riferimento")
                 pCosto = Val(reader.ReadElementString("Costo"))
                 pConsumo = Val(reader.ReadElementString("Consumo"))
@@ -517,8 +517,8 @@ Namespace DIAGNOSI
             On Error Resume Next
             writer.WriteStartElement("Consumo")
             writer.WriteElementString("GUID", pGUID)
-            writer.WriteElementString("Dal", XmlConvert.ToString(pDal, XmlDateTimeSerializationMode.Utc))
-            writer.WriteElementString("Al", XmlConvert.ToString(pAl, XmlDateTimeSerializationMode.Utc))
+            writer.WriteElementString("Dal", XmlConvert.ToString(pDal, XmlDateTimeSerializationMode.Unspecified))
+            writer.WriteElementString("Al", XmlConvert.ToString(pAl, XmlDateTimeSerializationMode.Unspecified))
             writer.WriteElementString("Riferimento", pRiferimento)
             writer.WriteElementString("Costo", Str(pCosto))
             writer.WriteElementString("Consumo", Str(pConsumo))
