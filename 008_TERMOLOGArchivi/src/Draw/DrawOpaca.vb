@@ -666,10 +666,10 @@ Public Class DrawOpaca
                     p1(5) = New Point(x + yhh, y - xw)
                     p1(6) = New Point(x + yhh, y)
                 Else
-                    ' Downward arrow. Example yy2 = 300: body from YY1 - 320 to YY1 + 20, tip at
-                    ' YY1 + 60, so it lies mostly above the section.
+                    ' Downward arrow. Example yy2 = 300: body from YY1 - 20 to YY1 + 320, tip at
+                    ' YY1 + 360, so it crosses the section.
                     x = XX1 + xx2 / 2 - yhh / 2
-                    y = YY1 - yy2 - hl
+                    y = YY1 - hl
                     p1(0) = New Point(x, y)
                     p1(1) = New Point(x, y + xw)
                     p1(2) = New Point(x - j, y + xw)
