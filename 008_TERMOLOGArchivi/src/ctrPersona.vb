@@ -273,19 +273,19 @@ Public Class ctrPersona
         If Col.Count > 20 Then
             Dim currIniziale As String = ""
 
-            ' Slots 0 to 24 hold the letters A to Y, and slot 25 is the "?" group.
-            Dim MenuItem(25) As ToolStripMenuItem
-            For i = 0 To 24
+            ' Slots 0 to 25 hold the letters A to Z, and slot 26 is the "?" group.
+            Dim MenuItem(26) As ToolStripMenuItem
+            For i = 0 To 25
                 MenuItem(i) = ContextMenuStrip1.Items.Add(Chr(65 + i))
                 MenuItem(i).Tag = -3
             Next
-            MenuItem(25) = ContextMenuStrip1.Items.Add("?")
-            MenuItem(25).Tag = -4
+            MenuItem(26) = ContextMenuStrip1.Items.Add("?")
+            MenuItem(26).Tag = -4
 
             For Each Elemento In Col
-                ' Blank, numeric or unsupported initials fall into slot 25. For example, "b"
+                ' Blank, numeric or unsupported initials fall into slot 26. For example, "b"
                 ' becomes "B", and 66 - 65 = 1.
-                Dim ini As Integer = 25
+                Dim ini As Integer = 26
                 Dim ch As Char = Elemento.Iniziale.ToUpper
                 If Not String.IsNullOrWhiteSpace(ch) Then
                     If Not IsNumeric(ch) Then
@@ -308,7 +308,7 @@ Public Class ctrPersona
             Next
 
             ' Letter groups with no contacts are removed, so only initials in use appear.
-            For i = 0 To 25
+            For i = 0 To 26
                 If MenuItem(i).DropDownItems.Count = 0 Then ContextMenuStrip1.Items.Remove(MenuItem(i))
             Next
 

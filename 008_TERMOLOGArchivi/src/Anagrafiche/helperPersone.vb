@@ -51,27 +51,29 @@ Public Class helperPersone
         If collAnagrafiche.Count > 20 Then
 
             Dim Iniziale As String = ""
-            ' There are 26 slots, 0 to 25: the letters A to Y (Chr 65 to 89) and "?" in slot 25.
+            ' There are 27 slots, 0 to 26: the letters A to Z (Chr 65 to 90) and "?" in slot 26.
             ' Items.Add(String) on a ContextMenuStrip creates ToolStripMenuItem instances.
-            Dim Submenu(25) As System.Windows.Forms.ToolStripMenuItem
-            For i As Integer = 0 To 24
+            Dim Submenu(26) As System.Windows.Forms.ToolStripMenuItem
+            For i As Integer = 0 To 25
                 Submenu(i) = ContextMenuStrip1.Items.Add(Chr(65 + i))
                 Submenu(i).Tag = -3
             Next
-            Submenu(25) = ContextMenuStrip1.Items.Add("?")
-            Submenu(25).Tag = -4
+            Submenu(26) = ContextMenuStrip1.Items.Add("?")
+            Submenu(26).Tag = -4
 
             Dim pos As Integer
             For Each persona As clAnagrafica In collAnagrafiche
                 ' A blank initial goes to the "?" submenu.
                 If persona.Iniziale = " " Then
-                    Submenu(25).DropDownItems.Add(persona.ToString())
-                    Submenu(25).DropDownItems.Item(Submenu(25).DropDownItems.Count - 1).Tag = persona
-                    Submenu(25).DropDownItems.Item(Submenu(25).DropDownItems.Count - 1).ToolTipText = My.Resources.Clicca_per_compilare_automatic & persona.ToString
-                    Submenu(25).DropDownItems.Item(Submenu(25).DropDownItems.Count - 1).Image = My.Resources.anagrafica_16
+                    Submenu(26).DropDownItems.Add(persona.ToString())
+                    Submenu(26).DropDownItems.Item(Submenu(26).DropDownItems.Count - 1).Tag = persona
+                    Submenu(26).DropDownItems.Item(Submenu(26).DropDownItems.Count - 1).ToolTipText = My.Resources.Clicca_per_compilare_automatic & persona.ToString
+                    Submenu(26).DropDownItems.Item(Submenu(26).DropDownItems.Count - 1).Image = My.Resources.anagrafica_16
                 Else
-                    ' This expects an uppercase initial, e.g. "C" gives 67 - 65 = 2.
-                    pos = Asc(persona.Iniziale) - 65
+                    ' The initial is taken uppercase, e.g. "c" gives 67 - 65 = 2. Digits, accented
+                    ' letters and other signs fall outside A to Z and go to the "?" submenu.
+                    pos = Asc(persona.Iniziale.ToUpper) - 65
+                    If pos < 0 Or pos > 25 Then pos = 26
                     Submenu(pos).DropDownItems.Add(persona.ToString())
                     Submenu(pos).DropDownItems.Item(Submenu(pos).DropDownItems.Count - 1).Tag = persona
                     Submenu(pos).DropDownItems.Item(Submenu(pos).DropDownItems.Count - 1).ToolTipText = My.Resources.Clicca_per_compilare_automatic & persona.ToString
@@ -80,7 +82,7 @@ Public Class helperPersone
             Next
 
             ' Letter groups with no contacts are removed, so only the letters in use appear.
-            For i As Integer = 0 To 25
+            For i As Integer = 0 To 26
                 If Submenu(i).DropDownItems.Count = 0 Then
                     ContextMenuStrip1.Items.Remove(Submenu(i))
                 End If

@@ -44,25 +44,27 @@ Public Class Globale
         ' for flat.
         If 20 < CollAnagrafica.Count Then
             Dim ContactLetter As String = ""
-            Dim SubMenuType(25) As ToolStripMenuItem
+            Dim SubMenuType(26) As ToolStripMenuItem
             Dim ix As Integer
-            For ix = 0 To 24
+            For ix = 0 To 25
                 SubMenuType(ix) = ContextMenuStrip1.Items.Add(Chr(65 + ix))
                 SubMenuType(ix).Tag = -3
             Next
-            SubMenuType(25) = ContextMenuStrip1.Items.Add("?")
-            SubMenuType(25).Tag = -4
+            SubMenuType(26) = ContextMenuStrip1.Items.Add("?")
+            SubMenuType(26).Tag = -4
             For Each Anagrafica As Archivi.Elementi.clAnagrafica In CollAnagrafica
-                ' A contact whose initial is a blank goes into the "?" submenu at index 25.
+                ' A contact whose initial is a blank goes into the "?" submenu at index 26.
                 If Anagrafica.Iniziale = " " Then
-                    SubMenuType(25).DropDownItems.Add(Anagrafica.ToString)
-                    SubMenuType(25).DropDownItems(SubMenuType(25).DropDownItems.Count - 1).Tag = Anagrafica
-                    SubMenuType(25).DropDownItems(SubMenuType(25).DropDownItems.Count - 1).ToolTipText = "Clicca per compilare automaticamente i campi con i dati di " & Anagrafica.ToString
-                    SubMenuType(25).DropDownItems(SubMenuType(25).DropDownItems.Count - 1).Image = Archivi.My.Resources.anagrafica_16
+                    SubMenuType(26).DropDownItems.Add(Anagrafica.ToString)
+                    SubMenuType(26).DropDownItems(SubMenuType(26).DropDownItems.Count - 1).Tag = Anagrafica
+                    SubMenuType(26).DropDownItems(SubMenuType(26).DropDownItems.Count - 1).ToolTipText = "Clicca per compilare automaticamente i campi con i dati di " & Anagrafica.ToString
+                    SubMenuType(26).DropDownItems(SubMenuType(26).DropDownItems.Count - 1).Image = Archivi.My.Resources.anagrafica_16
                 Else
-                    ' The initial is turned into a submenu index by its character code minus that
-                    ' of "A", so "A" gives 0 and "C" gives 2.
-                    Dim eachItemType As Integer = Asc(Anagrafica.Iniziale) - 65
+                    ' The uppercase initial is turned into a submenu index by its character code
+                    ' minus that of "A", so "a" or "A" gives 0 and "C" gives 2. Digits, accented
+                    ' letters and other signs fall outside A to Z and go to the "?" submenu.
+                    Dim eachItemType As Integer = Asc(Anagrafica.Iniziale.ToUpper) - 65
+                    If eachItemType < 0 Or eachItemType > 25 Then eachItemType = 26
                     SubMenuType(eachItemType).DropDownItems.Add(Anagrafica.ToString)
                     SubMenuType(eachItemType).DropDownItems(SubMenuType(eachItemType).DropDownItems.Count - 1).Tag = Anagrafica
                     SubMenuType(eachItemType).DropDownItems(SubMenuType(eachItemType).DropDownItems.Count - 1).ToolTipText = "Clicca per compilare automaticamente i campi con i dati di " & Anagrafica.ToString
@@ -71,7 +73,7 @@ Public Class Globale
             Next
             ' Every letter submenu is added first and filled afterwards, so the ones left empty
             ' are removed here and only letters that have contacts stay visible.
-            For ix = 0 To 25
+            For ix = 0 To 26
                 If 0 = SubMenuType(ix).DropDownItems.Count Then
                     ContextMenuStrip1.Items.Remove(SubMenuType(ix))
                 End If
