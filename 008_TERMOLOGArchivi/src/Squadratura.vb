@@ -109,13 +109,26 @@ Public Class Squadratura
         writer.WriteElementString("MargineSopra", Str(Me.MargineSopra))
         writer.WriteElementString("MargineSotto", Str(Me.MargineSotto))
 
+        ' Each text goes inside its own "TestoStampa" element, which TestoStampa.ReadXml opens.
+        writer.WriteStartElement("TestoStampa")
         Me.TestoSinistra.WriteXml(writer)
+        writer.WriteEndElement()
+        writer.WriteStartElement("TestoStampa")
         Me.TestoCentro.WriteXml(writer)
+        writer.WriteEndElement()
+        writer.WriteStartElement("TestoStampa")
         Me.TestoDestra.WriteXml(writer)
+        writer.WriteEndElement()
 
+        writer.WriteStartElement("TestoStampa")
         Me.TestoSottoSinistra.WriteXml(writer)
+        writer.WriteEndElement()
+        writer.WriteStartElement("TestoStampa")
         Me.TestoSottoCentro.WriteXml(writer)
+        writer.WriteEndElement()
+        writer.WriteStartElement("TestoStampa")
         Me.TestoSottoDestra.WriteXml(writer)
+        writer.WriteEndElement()
 
         writer.WriteEndElement()
     End Sub

@@ -18,8 +18,12 @@ Namespace Global.TERMOLOG.Archivi
     Public Function GetSchema() As XmlSchema Implements IXmlSerializable.GetSchema
         Return Nothing
     End Function
+    ''' <summary>
+    ''' The reader stands on the element that wraps the values, whatever its name: the
+    ''' serializer's own, or the "TestoStampa" element that Squadratura writes around each text.
+    ''' </summary>
     Public Sub ReadXml(reader As XmlReader) Implements IXmlSerializable.ReadXml
-        reader.ReadStartElement("TestoStampa")
+        reader.ReadStartElement()
         ' Elements are read in the fixed order WriteXml writes them: Testo, Colore, Font. Changing
         ' the order in only one of the two methods breaks reading.
         Testo = reader.ReadElementString("Testo")
@@ -31,12 +35,11 @@ Namespace Global.TERMOLOG.Archivi
         Dim Opzioni As New XmlWriterSettings
         Opzioni.Indent = True
         Opzioni.NewLineOnAttributes = True
-        ' ReadXml opens this wrapper element by the same name.
-        writer.WriteStartElement("TestoStampa")
+        ' Only the values are written: the wrapping element is opened by the caller, as
+        ' IXmlSerializable expects.
         writer.WriteElementString("Testo", Testo)
         writer.WriteElementString("Colore", TERMOLOG.Strumenti.ControlliStringhe.ConvertToString(Colore))
         writer.WriteElementString("Font", TERMOLOG.Strumenti.ControlliStringhe.ConvertToString(Font))
-        writer.WriteEndElement()
     End Sub
 
     Public Function Clone() As Object Implements ICloneable.Clone
