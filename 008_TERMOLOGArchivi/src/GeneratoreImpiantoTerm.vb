@@ -625,9 +625,9 @@ Public Class clGeneratore
         ' The file name is fixed, so each call overwrites the previous datasheet in the temp
         ' folder.
         Dim PathCaldaia = IO.Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2, "Caldaia.doc")
-        GestoreTxtControl.SalvaFile(txT, PathCaldaia)
-
         StampaGenerica.AggiungiPieDiPagina(txT, False, False, Nothing)
+
+        GestoreTxtControl.SalvaFile(txT, PathCaldaia)
 
         Return PathCaldaia
 

@@ -547,9 +547,9 @@ Namespace Global.TERMOLOG.Archivi
         Dim perquando As String
         ' The same file name is used on every call, so each sheet overwrites the previous one.
         perquando = Path.Combine(TERMOLOG.Strumenti.Programma.Folder_Temp2(), "collettore.doc")
-        GestoreTxtControl.SalvaFile(txt, perquando)
-
         StampaGenerica.AggiungiPieDiPagina(txt, False, False, Nothing)
+
+        GestoreTxtControl.SalvaFile(txt, perquando)
 
         Stampa = perquando
     End Function
