@@ -56,7 +56,14 @@ Public Class frmCircuitoGenerazioneUTA
         cmbTipoFunzionamento_GU.Text = clGeneratoreBase_XML.DaEnumAStringa_E_TIPO_FUNZIONAMENTO_GU(generatore.TipoFunzionamento_GU_2013)
         chkHoCircuito_GU.Checked = generatore.boolHoCircuito_GU_2013
         txtWauxGU.Text = Format(generatore.Aux_Waux_GU_2013, "#,##0.0")
-        collTubi = generatore.Tubazioni_GU_2013
+        ' The pipe buttons work on copies in collTubi until Registra saves it.
+        collTubi = New clCollezioneTubazioni
+        For i As Integer = 0 To generatore.Tubazioni_GU_2013.Count - 1
+            collTubi.Add(CType(generatore.Tubazioni_GU_2013(i).Clone, clTubazione))
+            ' Clone makes a new pipe with a new GUID and a "Copia di" name; these copies keep both.
+            collTubi(i).GUID = generatore.Tubazioni_GU_2013(i).GUID
+            collTubi(i).Descrizione = generatore.Tubazioni_GU_2013(i).Descrizione
+        Next
 
         Mostra_Tubazioni()
 
