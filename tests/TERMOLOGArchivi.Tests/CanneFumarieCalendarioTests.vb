@@ -42,4 +42,28 @@ Public Class CanneFumarieCalendarioTests
         End Try
     End Sub
 
+    ' The opening diameter D of the ambient data comes back from a save, and data saved without it still reads its L.
+    <Fact> Sub Diametro_D_dell_ambiente_salvato_e_riletto()
+        Dim a As New DatiAmbiente With {.Pv = 10, .D = 150, .L = 3}
+        Dim sb As New System.Text.StringBuilder
+        Using w = System.Xml.XmlWriter.Create(sb)
+            a.WriteXml(w)
+        End Using
+        Dim letto As New DatiAmbiente
+        Using r = System.Xml.XmlReader.Create(New IO.StringReader(sb.ToString()))
+            r.MoveToContent()
+            letto.ReadXml(r)
+        End Using
+        Assert.Equal(150.0, letto.D, 3)
+        Assert.Equal(3.0, letto.L, 3)
+
+        Dim vecchio As New DatiAmbiente
+        Using r = System.Xml.XmlReader.Create(New IO.StringReader(System.Text.RegularExpressions.Regex.Replace(sb.ToString(), "<D>[^<]*</D>", "")))
+            r.MoveToContent()
+            vecchio.ReadXml(r)
+        End Using
+        Assert.Equal(0.0, vecchio.D, 3)
+        Assert.Equal(3.0, vecchio.L, 3)
+    End Sub
+
 End Class

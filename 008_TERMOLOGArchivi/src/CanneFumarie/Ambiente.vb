@@ -379,6 +379,9 @@ Namespace CanneFumarie
                 T1 = Val(reader.ReadElementString("T1"))
                 T2 = Val(reader.ReadElementString("T2"))
                 Pv = Val(reader.ReadElementString("Pv"))
+                ' Files saved without D fail this read without moving the reader, so D stays 0
+                ' and L is read next as before.
+                D = Val(reader.ReadElementString("D"))
                 L = Val(reader.ReadElementString("L"))
                 r = Val(reader.ReadElementString("r"))
                 Z = Val(reader.ReadElementString("Z"))
@@ -420,6 +423,7 @@ Namespace CanneFumarie
             writer.WriteElementString("T1", Str(T1))
             writer.WriteElementString("T2", Str(T2))
             writer.WriteElementString("Pv", Str(Pv))
+            writer.WriteElementString("D", Str(D))
             writer.WriteElementString("L", Str(L))
             writer.WriteElementString("r", Str(r))
             writer.WriteElementString("Z", Str(Z))
