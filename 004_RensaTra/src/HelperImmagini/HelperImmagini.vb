@@ -42,7 +42,7 @@ Public Module HelperImmagini
 			
 			Dim memstream As New MemoryStream(arrayByte)
             img = Image.FromStream(memstream)
-            memstream.Close()
+            ' The stream is left open: the image reads from it for as long as it lives.
 
 			'Se l'immagine non ha dimenzioni significa che non è valida
 			If img IsNot Nothing AndAlso (img.Width = 0 Or img.Height = 0) Then
