@@ -18,4 +18,14 @@ Public Class ClimaCsvTests
         Assert.Equal(49, righe.Count)
         Assert.StartsWith("2015;1;1;1;", righe(1))
     End Sub
+
+    ' The annual irradiance totals count the year only, not the 336 warm-up hours put before it.
+    <Fact>
+    Public Sub ITotaliAnnuiNonContanoLeOreDiAvviamento()
+        Dim m As New Global.EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016(True)
+        m.climate = Enumerable.Range(0, 336 + 48).Select(Function(h) New Global.EN_ISO_DIS_52016.EN_ISO_DIS_52016.clEN_ISO_DIS_52016_Climate With {
+            .I_sol_H = If(h < 336, 500, 10)}).ToArray()
+        m.ValoriAnnuali()
+        Assert.Equal(480.0, m.AnnualeClimate.I_sol_H)
+    End Sub
 End Class

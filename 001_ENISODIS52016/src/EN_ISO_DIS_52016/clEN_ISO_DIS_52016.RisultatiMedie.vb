@@ -60,10 +60,10 @@ Namespace EN_ISO_DIS_52016
             AnnualeClimate = New clEN_ISO_DIS_52016_AnnualiClimate
             Dim ntimes As Integer = HoursCount()
             ' With fewer than 14 samples, AnnualeClimate stays as freshly created. Summation
-            ' starts at index 13.
+            ' skips the periodoCalibrazione warm-up hours that the import puts in front.
             If ntimes < 14 Then Exit Sub
             ' Only every TimeStep-th sample is added, and the sum is not scaled by TimeStep.
-            For t = 13 To ntimes - 1 Step general.TimeStep
+            For t = periodoCalibrazione To ntimes - 1 Step general.TimeStep
                 With climate(t)
                     AnnualeClimate.I_sol_H += .I_sol_H
                     AnnualeClimate.I_sol_E += .I_sol_E

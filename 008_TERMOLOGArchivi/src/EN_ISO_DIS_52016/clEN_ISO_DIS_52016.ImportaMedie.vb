@@ -134,9 +134,9 @@ Namespace EN_ISO_DIS_52016
             'annuale climate
             If (cont >= 14) Then
                 Dim cat As Integer = cont - 1
-                ' Summing starts at index 13 and moves by general.TimeStep. Because of this, fewer
-                ' than 14 steps leave all totals untouched.
-                For ftj As Integer = 13 To cat Step Me.general.TimeStep
+                ' Summing skips the periodoCalibrazione warm-up hours that the import puts in front
+                ' and moves by general.TimeStep. Without hours past the warm-up the totals stay 0.
+                For ftj As Integer = periodoCalibrazione To cat Step Me.general.TimeStep
                     With Me.climate(ftj)
                         Me.AnnualeClimate.I_sol_H += .I_sol_H
                         Me.AnnualeClimate.I_sol_E += .I_sol_E
