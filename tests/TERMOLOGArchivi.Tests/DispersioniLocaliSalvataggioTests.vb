@@ -118,4 +118,23 @@ Public Class DispersioniLocaliSalvataggioTests
         LasciaLaChiusura("<r><w><clip /></w><dopo>1</dopo></r>", Sub(r) Call New clLocale_OUTPUT_INV_Ventilazione_Portata().ReadXml(r))
     End Sub
 
+    ' A summer result with day 1 hour 11 at zero and day 11 hour 1 set comes back with each hour
+    ' in its own cell. A file in the older naming, without separator, still loads.
+    <Fact> Sub Risultato_estivo_riletto_tiene_distinti_giorno_e_ora()
+        Dim d As New clDispersione_OUTPUT_PRO_C
+        d.Fi_Tr(11, 1) = 5
+        Dim c As New clDispersione_OUTPUT_PRO_C
+        c.ReadXml(Leggi(Scrivi(Sub(w) d.WriteXml(w))))
+        Assert.Equal({0F, 5F}, {c.Fi_Tr(1, 11), c.Fi_Tr(11, 1)})
+        Dim vecchio As New clDispersione_OUTPUT_PRO_C
+        vecchio.ReadXml(Leggi("<r><w><c><c25> 3</c25></c></w></r>"))
+        Assert.Equal(3F, vecchio.Fi_Tr(2, 5))
+    End Sub
+
+    ' An all-zero summer result saved by older versions as an empty element leaves the parent's
+    ' end tag to the caller.
+    <Fact> Sub Risultato_estivo_vuoto_dei_vecchi_file_lascia_al_chiamante_la_chiusura()
+        LasciaLaChiusura("<r><w><c /></w><dopo>1</dopo></r>", Sub(r) Call New clDispersione_OUTPUT_PRO_C().ReadXml(r))
+    End Sub
+
 End Class

@@ -162,7 +162,12 @@ Namespace Edificio
             'su errore di lettura passa oltre
             On Error Resume Next
             ' Acts only when the reader is already on the "c" start tag. Otherwise nothing is
-            ' consumed and the reader is not moved.
+            ' consumed and the reader is not moved. An empty "c", as older files hold for an
+            ' all-zero result, is stepped over so the parent's end tag stays for the caller.
+            If reader.Name = "c" AndAlso reader.IsEmptyElement Then
+                reader.Read()
+                Exit Sub
+            End If
             If reader.Name = "c" Then
                 reader.ReadStartElement("c")
                 If reader.Name = "_a" Then
@@ -187,11 +192,18 @@ Namespace Edificio
                     Me.g_gl = Val(reader.ReadElementString("_f"))
                 End If
                 Dim ch As String = ""
+                ' The "s" marker means day and hour are separated by "_". Older files have no
+                ' marker and no separator, so there day 1 hour 11 and day 11 hour 1 share a name.
+                Dim sep As String = ""
+                If reader.Name = "s" Then
+                    reader.ReadElementString("s")
+                    sep = "_"
+                End If
                 For i = 0 To 30
                     For j = 0 To 23
-                        ' The cell suffix is day then hour with no separator. Day 3, hour 14 gives
-                        ' "314", so the names are "a314", "b314" and so on.
-                        ch = i.ToString + j.ToString
+                        ' The cell suffix is day, separator, hour. Day 3, hour 14 gives "3_14", so
+                        ' the names are "a3_14", "b3_14" and so on ("a314" in older files).
+                        ch = i.ToString + sep + j.ToString
 
                         ' Each check consumes its element only when the name matches at the
                         ' current position. The ten checks must keep the a to l order that
@@ -230,8 +242,8 @@ Namespace Edificio
                     Next
                 Next
                 ' The corrections follow the grid, as in WriteXml. "c1" to "c3" cannot clash with
-                ' grid names, because those have at least two digits after the letter, as in
-                ' "c00".
+                ' grid names, because those have a day and an hour after the letter, as in "c0_0"
+                ' or, in older files, "c00".
                 If reader.Name = "c1" Then
                     Me.correzioneColore = Val(reader.ReadElementString())
                 End If
@@ -249,8 +261,8 @@ Namespace Edificio
 
         ''' <summary>
         ''' Writes only non-zero values, but btrx only when it is not 1. An all-zero result with a
-        ''' btrx of 1 gives an empty "c" element. The largest
-        ''' output has 6 scalars, 31 × 24 × 10 = 7440 grid elements and 3 corrections.
+        ''' btrx of 1 gives a "c" element holding only the "s" marker. The largest
+        ''' output has 6 scalars, the marker, 31 × 24 × 10 = 7440 grid elements and 3 corrections.
         ''' </summary>
         Sub WriteXml(writer As XmlWriter)
             'su errore di lettura passa oltre
@@ -278,11 +290,13 @@ Namespace Edificio
                 writer.WriteElementString("_f", Str(Me.g_gl))
             End If
             Dim ch As String = ""
+            ' The marker tells ReadXml that day and hour are separated by "_".
+            writer.WriteElementString("s", "0")
             ' Day in the outer loop and hour in the inner loop. ReadXml walks the same order and
             ' depends on it.
             For i = 0 To 30
                 For j = 0 To 23
-                    ch = i.ToString + j.ToString
+                    ch = i.ToString + "_" + j.ToString
 
                     ' The letters a to l, with no "j", must stay paired with the same grids as in
                     ' ReadXml. The scalars use "_a" to "_f" so they never collide with these grid
