@@ -137,4 +137,13 @@ Public Class DispersioniLocaliSalvataggioTests
         LasciaLaChiusura("<r><w><c /></w><dopo>1</dopo></r>", Sub(r) Call New clDispersione_OUTPUT_PRO_C().ReadXml(r))
     End Sub
 
+    ' Whether the zone loses heat toward a bordering building comes back as saved.
+    <Fact> Sub Edificio_confinante_riletto_conserva_la_dispersione_verso_di_esso()
+        Dim d As New clZR_OUTPUT_INV_PerOgni_EdificioConfinante(3, "Vicino") With {.DisperdoVersoQuestoEdificioConfinante = True, .Htia = 2.5}
+        Dim c As New clZR_OUTPUT_INV_PerOgni_EdificioConfinante
+        c.ReadXml(Leggi(Scrivi(Sub(w) d.WriteXml(w))))
+        Assert.True(c.DisperdoVersoQuestoEdificioConfinante)
+        Assert.Equal(2.5, c.Htia)
+    End Sub
+
 End Class

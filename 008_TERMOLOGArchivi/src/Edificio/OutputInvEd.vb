@@ -88,8 +88,8 @@ Public Class clZR_OUTPUT_INV_PerOgni_EdificioConfinante
         ' reaches the caller.
         On Error GoTo 0
 
-        ' DisperdoVersoQuestoEdificioConfinante is neither read here nor written by WriteXml, so
-        ' it keeps its current value through this format.
+        ' DisperdoVersoQuestoEdificioConfinante is written only when True, so a file without it
+        ' leaves the current value.
         If reader.Name = "clZR_OUTPUT_INV_PerOgni_EdificioConfinante" Then
 
             reader.ReadStartElement("clZR_OUTPUT_INV_PerOgni_EdificioConfinante")
@@ -100,6 +100,9 @@ Public Class clZR_OUTPUT_INV_PerOgni_EdificioConfinante
             If reader.Name = "Descrizione_EdConf" Then
                 Descrizione_EdConf = reader.ReadElementString("Descrizione_EdConf")
 
+            End If
+            If reader.Name = "DisperdoVersoQuestoEdificioConfinante" Then
+                DisperdoVersoQuestoEdificioConfinante = CBool(reader.ReadElementString("DisperdoVersoQuestoEdificioConfinante"))
             End If
             If reader.Name = "Htia" Then
                 Htia = Val(reader.ReadElementString("Htia"))
@@ -136,6 +139,9 @@ Public Class clZR_OUTPUT_INV_PerOgni_EdificioConfinante
 
         writer.WriteElementString("ID_EdConf", Str(ID_EdConf))
         writer.WriteElementString("Descrizione_EdConf", Descrizione_EdConf)
+        If DisperdoVersoQuestoEdificioConfinante Then
+            writer.WriteElementString("DisperdoVersoQuestoEdificioConfinante", DisperdoVersoQuestoEdificioConfinante.ToString)
+        End If
 
         If Htia <> 0 Then
             writer.WriteElementString("Htia", Str(Htia))
