@@ -131,6 +131,16 @@ Public Class DispersioniLocaliSalvataggioTests
         Assert.Equal(3F, vecchio.Fi_Tr(2, 5))
     End Sub
 
+    ' A room's summer result with day 1 hour 11 at zero and day 11 hour 1 set comes back with
+    ' each hour in its own cell.
+    <Fact> Sub Risultato_estivo_del_locale_riletto_tiene_distinti_giorno_e_ora()
+        Dim l As New clLocale_OUTPUT_PRO_C
+        l.Fi_Tr(11, 1) = 5
+        Dim c As New clLocale_OUTPUT_PRO_C
+        c.ReadXml(Leggi(Scrivi(Sub(w) l.WriteXml(w))))
+        Assert.Equal({0F, 5F}, {c.Fi_Tr(1, 11), c.Fi_Tr(11, 1)})
+    End Sub
+
     ' An all-zero summer result saved by older versions as an empty element leaves the parent's
     ' end tag to the caller.
     <Fact> Sub Risultato_estivo_vuoto_dei_vecchi_file_lascia_al_chiamante_la_chiusura()

@@ -274,9 +274,16 @@ Public Class clLocale_OUTPUT_PRO_C
 			' elements must appear in exactly the order WriteXml produces them. An element out of
 			' place is left unread, and the checks after it will not match.
 			Dim Riferimento As String = ""
+			' The "s" marker means day and hour are separated by "_". Older files have no marker and
+			' no separator, so there day 1 hour 11 and day 11 hour 1 share a name.
+			Dim sep As String = ""
+			If reader.Name = "s" Then
+				reader.ReadElementString("s")
+				sep = "_"
+			End If
 			For giorno As Integer = 0 To 30
 				For ora As Integer = 0 To 23
-					Riferimento = giorno.ToString & ora.ToString
+					Riferimento = giorno.ToString & sep & ora.ToString
 					If reader.Name = "a" & Riferimento Then Fi_Tr(giorno, ora) = Val(reader.ReadElementString)
 					If reader.Name = "b" & Riferimento Then Fi_Irr(giorno, ora) = Val(reader.ReadElementString)
 					If reader.Name = "c" & Riferimento Then Fi_v_sen_inf(giorno, ora) = Val(reader.ReadElementString)
@@ -394,12 +401,14 @@ Public Class clLocale_OUTPUT_PRO_C
 		If x_i <> 0 Then writer.WriteElementString("x_i", Str(x_i))
 
 		Dim Riferimento As String = ""
+		' The marker tells ReadXml that day and hour are separated by "_".
+		writer.WriteElementString("s", "0")
 		For giorno As Integer = 0 To 30
 			For ora As Integer = 0 To 23
-				' The name is a letter, then the day, then the hour, with no separator. For
-				' example, day 3, hour 12 gives "312", and Fi_Tr is then written as "a312".
-				' ReadXml builds the same names in the same order.
-				Riferimento = giorno.ToString & ora.ToString
+				' The name is a letter, then the day, "_" and the hour. For example, day 3, hour
+				' 12 gives "3_12", and Fi_Tr is then written as "a3_12". ReadXml builds the same
+				' names in the same order.
+				Riferimento = giorno.ToString & "_" & ora.ToString
 				' Str always uses a period as the decimal separator, whatever the culture, and
 				' puts a leading space before non-negative numbers. Val accepts both, so written
 				' values read back regardless of regional settings.
