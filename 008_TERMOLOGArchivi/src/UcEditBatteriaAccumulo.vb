@@ -124,7 +124,7 @@ Public Class UcEditBatteriaAccumulo
 
         Try
             ' If the archive delete fails, the base delete is skipped and the entry stays listed.
-            Dim res As Boolean = ArchivioGenerale.DABollitori.Delete(nomeDB, CInt(accumulatore.idDB))
+            Dim res As Boolean = ArchivioGenerale.DABatterieAccumulo.Delete(nomeDB, CInt(accumulatore.idDB))
             If Not res Then
                 Return False
             Else
@@ -145,7 +145,7 @@ Public Class UcEditBatteriaAccumulo
 
         ' The current id is passed so the entry being edited is not reported as a duplicate of
         ' itself.
-        If ArchivioGenerale.DABollitori.EsisteNomeBollitore(nomeDB, CInt(accumulatore.idDB), nome) Then
+        If ArchivioGenerale.DABatterieAccumulo.EsisteNomeBatteria(nomeDB, CInt(accumulatore.idDB), nome) Then
             Dim msg As String = String.Format(My.Resources.In_archivio_è_già_presente_un_, nome)
             MsgBox(msg, MsgBoxStyle.Exclamation, My.Resources.Attenzione)
             Return False
