@@ -437,6 +437,7 @@ new_name:
 
         NuovoID = elemento.Id
         NomeElemento = elemento.NomeCombustibile
+        Return NuovoID > 0
 
     End Function
 
