@@ -507,10 +507,11 @@ Public Class ctrViewRadiatori
         newOggetto.GUID = Guid.NewGuid.ToString
         ' For example, "Alpha 600" becomes "Alpha 600 (1)".
         newOggetto.Modello = newOggetto.Modello & " (1)"
-        newOggetto.writeOnDB(Nothing, False)
+        newOggetto.idDB = newOggetto.writeOnDB(Nothing, False)
 
         Dim nodo As Node = AdvTree1.SelectedNode.Copy
         nodo.Name = newOggetto.GUID
+        nodo.Tag = newOggetto.idDB
         ' Inserting at the selected index puts the copy directly above the original.
         AdvTree1.Nodes.Insert(AdvTree1.SelectedNode.Index, nodo)
         AdvTree1.SelectedNode = nodo
