@@ -40,8 +40,8 @@ Partial Public Class ctrCloud
 
             'effettuo upload della ultima modifica
             Dim lista() As Strumenti.it.logical.www4.ElementoCommunityLite = ws.Elementi_GetModificati(clWS.Crittografa(_login_user), clWS.Crittografa(login_password), dig, "PANNELLO_FOTOVOLTAICO", market, True)
-            ' A Nothing list skips all local work. Unless the call failed, the sync date is still
-            ' stored with a count of 0.
+            ' A Nothing list skips all local work and leaves the sync date as it was, so the
+            ' next run asks again from the same date.
             If (Not lista Is Nothing) Then
 
                 LogWriter.Log.WriteMessage($"Start Sync PANNELLO_FOTOVOLTAICO: {""}", TraceEventType.Information)
@@ -209,10 +209,9 @@ Partial Public Class ctrCloud
             End If
 
 
-            ' ws is Nothing only when creating the service failed. In that case, or when a statement
-            ' failed, the last sync date is left unchanged. Otherwise the date is stored even when
-            ' the list was empty or the credentials call returned nothing useful.
-            If (Not ws Is Nothing) AndAlso Not errore Then
+            ' The last sync date is stored only when the list came back and no statement failed;
+            ' otherwise it is left unchanged, so this period's changes are synced on a later run.
+            If (Not lista Is Nothing) AndAlso Not errore Then
                 ' The local current time becomes the cut-off passed to Elementi_GetModificati on
                 ' the next run. The count is kept as the note.
                 SetDataUltimaSincronizzazioneSqlCE(Now, "pannellifotovoltaici", countSync.ToString)
@@ -402,9 +401,9 @@ Gestione_Errore:
             End If
 
 
-            If (Not ws Is Nothing) AndAlso Not errore Then
-                ' The stored time is the next run's cut-off. It is written only when the service
-                ' object exists and no statement failed.
+            If (Not lista Is Nothing) AndAlso Not errore Then
+                ' The stored time is the next run's cut-off. It is written only when the list came
+                ' back and no statement failed.
                 SetDataUltimaSincronizzazioneSqlCE(Now, "combustibili", countSync.ToString)
             End If
         End If
@@ -583,9 +582,8 @@ Gestione_Errore:
 
             End If
 
-            If (Not ws Is Nothing) AndAlso Not errore Then
-                ' The sync time is stored only when the service object was created and no
-                ' statement failed.
+            If (Not lista Is Nothing) AndAlso Not errore Then
+                ' The sync time is stored only when the list came back and no statement failed.
                 SetDataUltimaSincronizzazioneSqlCE(Now, "anagrafiche", countSync.ToString)
             End If
         End If

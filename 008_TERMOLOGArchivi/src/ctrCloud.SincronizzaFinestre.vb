@@ -193,9 +193,10 @@ Partial Public Class ctrCloud
                 LogWriter.Log.WriteMessage(String.Format("End Sync PRECALCOLATE: {0}", ""), TraceEventType.Information)
             End If
 
-            ' The sync date is set to Now only when credentials exist and no statement failed. The
-            ' next run passes it to Elementi_GetModificati and RetrieveFromDBFastLite.
-            If _ws IsNot Nothing AndAlso Not errore Then
+            ' The sync date is set to Now only when credentials exist, the list came back and no
+            ' statement failed. The next run passes it to Elementi_GetModificati and
+            ' RetrieveFromDBFastLite.
+            If lista_da_aggiornare_c IsNot Nothing AndAlso Not errore Then
                 SetDataUltimaSincronizzazione(Now, "precalcolate", conta.ToString)
             End If
         End If
@@ -361,7 +362,7 @@ Gestione_Errore:
                 LogWriter.Log.WriteMessage(String.Format("End Sync FINESTRE: {0}", ""), TraceEventType.Information)
             End If
 
-            If _ws IsNot Nothing AndAlso Not errore Then
+            If lista_da_aggiornare_c IsNot Nothing AndAlso Not errore Then
                 SetDataUltimaSincronizzazione(Now, "finestre", conta.ToString)
             End If
         End If

@@ -183,9 +183,9 @@ Partial Public Class ctrCloud
 
             End If
 
-            ' wsclass is Nothing only if creating it failed. Otherwise, unless a statement failed,
-            ' the sync time moves to Now, and this also happens when no remote list came back.
-            If wsclass IsNot Nothing AndAlso Not erroreSync Then
+            ' The sync time moves to Now only when the remote list came back and no statement
+            ' failed.
+            If ElementiRemoto IsNot Nothing AndAlso Not erroreSync Then
                 SetDataUltimaSincronizzazione(Now, "materiali", Sincronizza_Materiali.ToString)
             End If
         End If
@@ -349,7 +349,7 @@ GestioneErrore:
 
             End If
 
-            If wsclass IsNot Nothing AndAlso Not erroreSync Then
+            If ElementiRemoto IsNot Nothing AndAlso Not erroreSync Then
                 SetDataUltimaSincronizzazione(Now, "opache", Sincronizza_Opache.ToString)
             End If
 
@@ -520,7 +520,7 @@ GestioneErrore:
                 Strumenti.LogWriter.Log.WriteMessage($"End Sync PONTITERMICI: {""}", TraceEventType.Information)
             End If
 
-            If wsclass IsNot Nothing AndAlso Not erroreSync Then
+            If ElementiRemoto IsNot Nothing AndAlso Not erroreSync Then
                 SetDataUltimaSincronizzazione(Now, "pontitermici", Sincronizza_PontiTermici.ToString)
             End If
 
