@@ -435,8 +435,8 @@ Partial Public Class clProgetto
     Dim _Ill_K3_Utente As Double
 
     ''' <summary>
-    ''' Not saved, so after reloading a project Ill_K3 falls back to its default until the value is
-    ''' entered again. Ill_K2_Utente, by contrast, is saved as i10.
+    ''' Saved with the project as the Ill_K3 element (WriteXml, read back by ReadXml), as
+    ''' Ill_K2_Utente is as Ill_K2; the XmlIgnore only keeps it out of XmlSerializer.
     ''' </summary>
     <XmlIgnore>
     Public Property Ill_K3_Utente As Double
