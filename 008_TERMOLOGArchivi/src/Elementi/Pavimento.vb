@@ -1655,8 +1655,8 @@ Namespace Elementi
                 If reader.Name = "Uve" Then Me.Uve = Val(reader.ReadElementString("Uve"))
                 If reader.Name = "Ubr" Then Me.Ubr = Val(reader.ReadElementString("Ubr"))
                 If reader.Name = "Ubnr" Then Me.Ubnr = Val(reader.ReadElementString("Ubnr"))
-                If reader.Name = "Ubi" Then Me.Ubi = Val(reader.ReadElementString("Ubi"))
                 If reader.Name = "Ube" Then Me.Ube = Val(reader.ReadElementString("Ube"))
+                If reader.Name = "Ubi" Then Me.Ubi = Val(reader.ReadElementString("Ubi"))
                 If reader.Name = "Uprima" Then Me.Uprima = Val(reader.ReadElementString("Uprima"))
                 If reader.Name = "StrutturaOggettoIntervento" Then Me.StrutturaOggettoIntervento = CBool(reader.ReadElementString("StrutturaOggettoIntervento"))
 
