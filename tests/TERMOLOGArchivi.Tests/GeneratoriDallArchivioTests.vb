@@ -4,8 +4,8 @@ Imports TERMOLOG.Archivi.Elementi
 Imports TERMOLOG.Strumenti
 Imports Xunit
 
-' Generators imported from the archive into the plant, an expansion vessel read from it, and a
-' storage battery's XML read on a machine with another culture.
+' Generators imported from the archive into the plant or saved in it again, an expansion vessel read
+' from it, and a storage battery's XML read on a machine with another culture.
 Public Class GeneratoriDallArchivioTests
 
     ''' <summary>A copy of the shipped archive where the program keeps it (Programma.Nome_db), as the home window's start puts it.</summary>
@@ -46,6 +46,26 @@ Public Class GeneratoriDallArchivioTests
         Dim id = CaldaiaABiomassa()
         Assert.Equal(0.9, CDbl(Importata(id, clProgetto.METODO_DI_CALCOLO.Analitico_B2, 1).Eta_gn_Pn), 3)
         Assert.Equal(0.9, CDbl(Importata(id, clProgetto.METODO_DI_CALCOLO.Semplificato, 1).Eta_gn_Pn), 3)
+    End Sub
+
+    ' A generator already in the archive saved again with the default arguments updates its row: one
+    ' row, with the new name, under the same id.
+    <Fact> Sub Generatore_salvato_di_nuovo_aggiorna_la_sua_riga()
+        Dim db = Archivio()
+        Dim g As New Generatore With {.Marca = "Prova", .Nome = "Caldaia 24"}
+        Dim id = g.WriteOnDB(db)
+        g.Nome = "Caldaia 24 bis"
+        Assert.Equal(id, g.WriteOnDB(db))
+        Dim letto As New Generatore
+        letto.RetrieveFromId(db, id)
+        Assert.Equal("Caldaia 24 bis", letto.Nome)
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & db)
+            cn.Open()
+            Using c = cn.CreateCommand()
+                c.CommandText = "SELECT COUNT(*) FROM Caldaie WHERE modello LIKE 'Caldaia 24%'"
+                Assert.Equal(1, CInt(c.ExecuteScalar()))
+            End Using
+        End Using
     End Sub
 
     ' The shipped vessel has no dimensions: it reads as empty, not as "-1" that a save would write back.

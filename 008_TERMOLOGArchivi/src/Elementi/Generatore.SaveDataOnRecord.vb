@@ -208,10 +208,9 @@ Namespace Elementi
                             Me.Id = idNuovo
                         End If
 
-                        ' An update happens only when idNuovo > 0 and Id is nonzero. With the
-                        ' default idNuovo = 0 a new row is always inserted, even if Id is already
-                        ' set.
-                        If (Me.Id = 0 Or idNuovo <= 0) Then
+                        ' A new row is inserted when Id is 0 or idNuovo is negative; otherwise
+                        ' the row of Id is updated, also with the default idNuovo = 0.
+                        If (Me.Id = 0 Or idNuovo < 0) Then
                             writeOnDB_Insert(strSQL)
                             ' A negative idNuovo forces the insert and clears Id, so the identity
                             ' read further down is the one stored back into Id.
