@@ -7,7 +7,7 @@ Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
 ' Opaque and precalculated structures saved, reloaded, looked up, listed and
-' exported.
+' exported, and a glazing built with its gas.
 Public Class StrutturePrecalcolateTests
 
     ' A fresh copy of the empty report database, with the columns its update adds.
@@ -72,6 +72,19 @@ Public Class StrutturePrecalcolateTests
         letta.RetrieveFromGUID(db, o.GUID)
         Assert.Equal(letta.Id, o.Id)
         Assert.Equal(250, Assert.Single(letta.Materiali).Spessore, 3)
+    End Sub
+
+    ' A double glazing with krypton in its 12 mm gap has the archive's krypton there, not argon, and
+    ' so a lower Ug than the same glazing with argon.
+    <Fact> Sub Vetro_doppio_al_kripton_ha_il_kripton_nell_intercapedine()
+        Dim db = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.GetDirectoryName(db))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), db, True)
+        Dim kripton As New Opaca, argon As New Opaca
+        kripton.RetrieveFromId(db, Opaca.CreaVetro(db, "Doppio kripton", 2, 4, Opaca.E_GAS.kripton, 12, False))
+        argon.RetrieveFromId(db, Opaca.CreaVetro(db, "Doppio argon", 2, 4, Opaca.E_GAS.argon, 12, False))
+        Assert.Equal("Kripton", kripton.Materiali(2).Nome)
+        Assert.True(kripton.U < argon.U)
     End Sub
 
     ' A wall named with an ampersand is exported for the CENED service as XML that can be read,

@@ -87,7 +87,7 @@ Namespace Elementi
                             Case E_GAS.aria
                                 vetro = 1993
                             Case E_GAS.kripton
-                                vetro = 1994
+                                vetro = 1996
                             Case E_GAS.SF6
                                 vetro = 1995
                             Case E_GAS.XENO
