@@ -743,10 +743,10 @@ Partial Public Class Finestra
     Sub RetrieveFromId(ByVal ilnomeDb As String, ByVal Id As Integer, Optional connection As SqlCeConnection = Nothing)
         On Error Resume Next
 
-        ' Skips the reload when this same nonzero Id was the last one read by this method. The
-        ' database path is not part of the check, so the same Id asked from another file returns
-        ' at once. Loads by GUID or description do not update this check.
-        If p_CaricataDaDb And Id = oldId And Id <> 0 And oldId <> 0 Then Exit Sub
+        ' Skips the reload only when this same nonzero Id was the last one read by this method,
+        ' from this same file, and the object still holds it: after a missing Id (Id 0), a load of
+        ' another row by GUID or description, or a load from another file, it reads again.
+        If p_CaricataDaDb And Id = oldId And Id = Me.Id And Id <> 0 And ilnomeDb = _NomeDB Then Exit Sub
         _NomeDB = ilnomeDb
         Me._LavoroSuArchivio = (Me._NomeDB.ToLower = Strumenti.Programma.Nome_db.ToLower())
         Dim chiudidb As Boolean
