@@ -5,8 +5,9 @@ Imports System.Threading
 Imports TERMOLOG.Archivi.Elementi
 Imports Xunit
 
-' The impact noise rating from a spectrum, a light double wall's formula, an
-' acoustic row saved beside another type's row, and a thermostatic valve's presetting curve.
+' The impact noise rating from a spectrum, a light double wall's formula and the one printed for a
+' light wall, an acoustic row saved beside another type's row, and a thermostatic valve's presetting
+' curve.
 Public Class AcusticaValvoleTests
 
     ' Sixteen third-octave bands at 60 dB: the impact reference curve rises until the excess of
@@ -25,6 +26,15 @@ Public Class AcusticaValvoleTests
         Dim rw As New Acustica_RW With {.leggera = True, .doppia = True, .massa = 20, .d = 10, .e = 3,
                                         .formula = "Germania – doppia struttura"}
         Assert.Equal(51.02, rw.Calcola(), 2)
+    End Sub
+
+    ' The printed formula of a light wall is the one of the name chosen, for a single wall and for a
+    ' double one alike.
+    <Fact> Sub Parete_leggera_singola_e_doppia_stampano_la_formula_scelta()
+        Assert.Equal("20·log(m') + 20·log(D) + e - 6",
+                     Formula.DammiFormula(False, True, False, "IEN Galileo Ferraris 1 – singola struttura", ""))
+        Assert.Equal("20·log(m') + 10·log(D) + e + 12",
+                     Formula.DammiFormula(False, True, True, "Germania – doppia struttura", ""))
     End Sub
 
     ' A floor's acoustic row saved for a structure that already has a wall row is read back.

@@ -258,7 +258,7 @@ Public Class Formula
             Elenco.Add("Gran Bretagna") 'Indice:13
             Elenco.Add("EAACA - calcestruzzo aerato autoclavato") 'Indice:14
         Else
-            If leggera = True And doppia = False Then
+            If leggera = True Then
                 Elenco.Add("Generale") 'Indice:1
                 Elenco.Add("IEN Galileo Ferraris 1 – singola struttura") 'Indice:2
                 Elenco.Add("IEN Galileo Ferraris 2 – singola struttura") 'Indice:3
@@ -328,7 +328,7 @@ Public Class Formula
                         criteri = "Massa superficiale > 80 e < 100 kg/m²."
                 End Select
             Else
-                If doppia = True And leggera = True Then
+                If leggera = True Then
                     Select Case indiceformula
                         Case Elenco(0)
                             StringaFormula = "20·log(m') - 2"
