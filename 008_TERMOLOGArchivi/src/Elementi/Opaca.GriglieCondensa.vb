@@ -27,9 +27,10 @@ Partial Public Class Opaca
 
         If IsNothing(_grigliaCondSuperficiale) Then _grigliaCondSuperficiale = New GridControl
 
-        ' Start month 9, 10, 11 maps to index 0, 1, 2 and end month 3, 2, 1 to index 6, 5, 4. Any
-        ' other month leaves the index at 0. For example, October to March loops i = 1 to 6,
-        ' giving six rows.
+        ' The months are counted from 0 (January), as the callers set them from Month - 1, and
+        ' index 0 is October as in calcola_Frsi: start 9, 10, 11 (October, November, December)
+        ' maps to index 0, 1, 2 and end 3, 2, 1 (April, March, February) to 6, 5, 4. Any other
+        ' month leaves the index at 0. For example, October to March loops i = 0 to 5, six rows.
         Dim mese_i, mese_f As Integer
         Select Case CC.MeseInizioRisc
             Case 9 'settembre
