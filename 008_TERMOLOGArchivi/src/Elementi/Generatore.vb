@@ -602,10 +602,10 @@ Namespace Elementi
 
         Public Sub RetrieveFromId(ByVal _nomeDb As String, ByVal Id As Integer)
             ' Database errors are thrown to the caller once the connection has been released.
-            ' The load is skipped only when this object was already loaded from the database and
-            ' the requested id equals the stored one, both nonzero. An id of 0 always triggers a
-            ' fresh query.
-            If p_CaricataDaDb And Id = oldId And Id <> 0 And oldId <> 0 Then
+            ' The load is skipped only when this object was already loaded from this same database
+            ' and the requested id equals the stored one and the object's own, all nonzero. An id of
+            ' 0 or another file always triggers a fresh query.
+            If p_CaricataDaDb And Id = oldId And Id = Me.Id And Id <> 0 And _nomeDb = NomeDB Then
                 Return
             End If
             ' The database name is stored before connecting, so it is kept even when nothing is

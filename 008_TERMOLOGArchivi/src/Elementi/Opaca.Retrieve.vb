@@ -92,8 +92,10 @@ Namespace Elementi
                                   Optional ByVal AncheAcustica As Boolean = False,
                                   Optional ByVal connection As SqlCeConnection = Nothing)
             On Error Resume Next
-            ' Skips the reload only when this same nonzero id was already read from the database.
-            If pCaricataDaDb = True And _Id = poldId And _Id <> 0 And poldId <> 0 Then
+            ' Skips the reload only when this same nonzero id was the last one read, from this same
+            ' file, and the object still holds it: after a missing id (Id 0) or from another file it
+            ' reads again.
+            If pCaricataDaDb = True And _Id = poldId And _Id = Id And _Id <> 0 And _pathDb = NomeDB Then
                 Exit Sub
             End If
 
