@@ -68,6 +68,20 @@ Public Class GeneratoriDallArchivioTests
         End Using
     End Sub
 
+    ' A generator that comes with the id it had in another archive, saved here by its GUID: as a new
+    ' row it gets that row's id, not the foreign one.
+    <Fact> Sub Generatore_salvato_per_GUID_prende_l_id_di_questo_archivio()
+        Dim db = Archivio()
+        Dim altro As New Generatore With {.Marca = "Prova", .Nome = "Gia qui"}
+        Dim idAltro = altro.WriteOnDB(db)
+        Dim g As New Generatore With {.Marca = "Prova", .Nome = "Condivisa", .GUID = Guid.NewGuid().ToString(), .Id = idAltro}
+        Dim id = g.WriteOnDB(db, 0, True)
+        Assert.NotEqual(idAltro, id)
+        Dim letto As New Generatore
+        letto.RetrieveFromId(db, id)
+        Assert.Equal("Condivisa", letto.Nome)
+    End Sub
+
     ' The shipped vessel has no dimensions: it reads as empty, not as "-1" that a save would write back.
     <Fact> Sub Vaso_senza_dimensioni_le_legge_vuote()
         Dim v As New VasoEspansione

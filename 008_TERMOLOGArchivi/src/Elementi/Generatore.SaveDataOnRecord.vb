@@ -173,13 +173,15 @@ Namespace Elementi
                     End If
 
                     ' GUID mode is an upsert: insert when no row has this GUID, otherwise update
-                    ' the matching row.
+                    ' the matching row. An insert clears Id first, so the new row's identity is read
+                    ' below and not the id the record came with.
                     If CercaConGUID Then
                         'inserisce solo se non esiste
                         If (GUID = "") Then
                             ' A record without a GUID gets a new one here, so it can be found by
                             ' GUID later.
                             GUID = System.Guid.NewGuid.ToString
+                            Me.Id = 0
                             writeOnDB_Insert(strSQL)
                         Else
                             CMD.CommandText = "SELECT COUNT([GUID]) FROM Caldaie WHERE [Guid]=@guidCerca"
@@ -191,6 +193,7 @@ Namespace Elementi
                             ' ExecuteScalar returns an Object, and it is compared with 0 through
                             ' late binding.
                             If cnt = 0 Then
+                                Me.Id = 0
                                 writeOnDB_Insert(strSQL)
                             Else
                                 writeOnDB_Update(strSQL, True)
