@@ -409,27 +409,27 @@ Public Class ctrAlberoStrutture
 
                     Select Case elementiCombustibili(j).Categoria
                         Case Archivi.clCombustibile.E_CATEGORIA.Gas_Naturale
-                            i.ImageIndex = 1
-                        Case Archivi.clCombustibile.E_CATEGORIA.Gasolio
-                            i.ImageIndex = 3
-                        Case Archivi.clCombustibile.E_CATEGORIA.GPL
                             i.ImageIndex = 5
-                        Case Archivi.clCombustibile.E_CATEGORIA.Carbone
+                        Case Archivi.clCombustibile.E_CATEGORIA.Gasolio
                             i.ImageIndex = 6
-                        Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
+                        Case Archivi.clCombustibile.E_CATEGORIA.GPL
                             i.ImageIndex = 7
+                        Case Archivi.clCombustibile.E_CATEGORIA.Carbone
+                            i.ImageIndex = 13
+                        Case Archivi.clCombustibile.E_CATEGORIA.Energia_elettrica
+                            i.ImageIndex = 3
                         Case Archivi.clCombustibile.E_CATEGORIA.Olio_combustibile
                             i.ImageIndex = 9
                         Case Archivi.clCombustibile.E_CATEGORIA.Teleriscaldamento
                             i.ImageIndex = 0
-                        Case Archivi.clCombustibile.E_CATEGORIA.GPL
-                            i.ImageIndex = 13
-                        Case Archivi.clCombustibile.E_CATEGORIA.Gas_naturale
+                        Case Archivi.clCombustibile.E_CATEGORIA.Teleraffrescamento
+                            i.ImageIndex = 10
+                        Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_liquida_o_gassosa
                             i.ImageIndex = 12
-                        Case Archivi.clCombustibile.E_CATEGORIA.gpl
+                        Case Archivi.clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani
                             i.ImageIndex = 11
                         Case Archivi.clCombustibile.E_CATEGORIA.Biomassa_solida
-                            i.ImageIndex = 10
+                            i.ImageIndex = 1
                     End Select
                 Next
 

@@ -54,6 +54,31 @@ Public Class ArchiviUITests
         End Using
     End Sub
 
+    ' The fuels' list shows each fuel with its category's icon (the icons are added in a fixed order: natural gas is 5,
+    ' gas oil 6, LPG 7, coal 13, electricity 3, solid biomass 1): natural gas showed the biomass icon.
+    <Fact> Sub Archivio_combustibili_mostra_l_icona_della_categoria()
+        ArchivioDelProgramma()
+        Dim icone As New Dictionary(Of clCombustibile.E_CATEGORIA, Integer) From {
+            {clCombustibile.E_CATEGORIA.Gas_naturale, 5}, {clCombustibile.E_CATEGORIA.Gasolio, 6}, {clCombustibile.E_CATEGORIA.GPL, 7},
+            {clCombustibile.E_CATEGORIA.Carbone, 13}, {clCombustibile.E_CATEGORIA.Energia_elettrica, 3}, {clCombustibile.E_CATEGORIA.Biomassa_solida, 1}}
+        Using cn = clHelperDBSqlCE.getConnectionWrite()
+            For Each c In icone.Keys
+                Call New clCombustibile With {.NomeCombustibile = c.ToString(), .Categoria = c}.writeOnDB(cn)
+            Next
+        End Using
+        Dim albero As New ArchiviUI.ctrAlberoStrutture With {.tipo = ArchiviUI.ctrAlberoStrutture.QUALE_STRUTTURA.COMBUSTIBILE, .Albero = False, .Dock = DockStyle.Fill}
+        Using f As New Form
+            f.Controls.Add(albero)
+            f.Show()
+            albero.New_Load(True)
+            Dim lista = Trova(Of ListView)(albero)
+            For Each c In icone.Keys
+                Assert.Equal(icone(c), lista.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = c.ToString()).ImageIndex)
+            Next
+            f.Close()
+        End Using
+    End Sub
+
     <Fact> Sub Preferito_del_materiale_cliccato_nell_albero_salvato_e_riletto()
         Dim db = ArchivioGenerale()
         Dim m As New Elementi.Materiale()
