@@ -53,6 +53,7 @@ Public Class ctrArchivio_Generatori_AriaCalda
 
             Me.CtrArchivio_Generatori_Produttore1.Marca = ogg.Marca
             Me.CtrArchivio_Generatori_Produttore1.Modello = ogg.Modello
+            Me.CtrArchivio_Generatori_Produttore1.Combustibile = Generatore.Testo_Combustibile(ogg.Combustibile)
             Me.CtrArchivio_Generatori_Produttore1.Descrizione = ogg.Descrizione
             Me.CtrArchivio_Generatori_Produttore1.Funzionamento = CInt(ogg.Funzionamento)
             Me.CtrArchivio_Generatori_Produttore1.Preferito = ogg.Preferito
@@ -61,7 +62,7 @@ Public Class ctrArchivio_Generatori_AriaCalda
 
             Me.txtPMin.Value = ogg.Dati30.Potenza1
 
-            Me.cmbTipo.SelectedIndex = CInt(ogg.TipoProduzione)
+            Me.cmbTipo.SelectedIndex = CInt(ogg.TipoApparecchio)
             Me.txtPMin.Enabled = (ogg.Funzionamento > 0)
 
         Else

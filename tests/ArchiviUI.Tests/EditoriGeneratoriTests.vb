@@ -61,6 +61,32 @@ Public Class EditoriGeneratoriTests
         End Using
     End Sub
 
+    ' A warm-air generator saved with GPL as on-off with two stages or modulating (the type's second entry) shows that type
+    ' and fuel when opened again, and keeps them saved again.
+    <Fact> Sub Aria_calda_riaperta_mostra_il_tipo_salvato()
+        Dim db = Archivio()
+        Using f As New Form
+            Dim ed As New ArchiviUI.ctrArchivio_Generatori_AriaCalda
+            f.Controls.Add(ed)
+            f.Show()
+            Produttore(ed).Marca = "Acme"
+            Produttore(ed).Modello = "AC 30"
+            Produttore(ed).Combustibile = "GPL"
+            Trova(Of ComboBox)(ed, "cmbTipo").SelectedIndex = 1
+            Assert.True(ed.Registra())
+            Dim riaperto As New ArchiviUI.ctrArchivio_Generatori_AriaCalda With {.id = ed.id}
+            f.Controls.Add(riaperto)
+            riaperto.New_Load()
+            Assert.Equal(1, Trova(Of ComboBox)(riaperto, "cmbTipo").SelectedIndex)
+            Assert.Equal("GPL", Produttore(riaperto).Combustibile)
+            Assert.True(riaperto.Registra())
+            Dim g As New Generatore
+            g.RetrieveFromId(db, ed.id)
+            Assert.Equal(Generatore.E_COMBUSTIBILE_GEN.GPL, g.Combustibile)
+            Assert.Equal(1, CInt(g.TipoApparecchio))
+        End Using
+    End Sub
+
     ' The editors save a new generator (district heating with its factors left blank too) and a stored one, and report a
     ' save that the archive cannot take (the archive file is missing) instead of a success.
     <Fact> Sub Editori_dei_generatori_salvano_e_segnalano_il_salvataggio_fallito()
