@@ -68,13 +68,13 @@ Public Class ctrWizardImpianti_TerminaliSuZone
 
                 If zona.GUIDUI_ZR = uiedificio.GUID Then
 
-                    griglia.RowCount = j
-
-                    ' RowCount grows before the lookup, but j advances only for filled rows. A
-                    ' zone with no entry of its own leaves row j for the next matching zone.
+                    ' A zone with no entry of its own gets no row, so RowCount grows only after
+                    ' the lookup, as j does.
                     If Not uguali AndAlso Not Terminali.TryGetTerminale(zona.GUIDZona, term_edificio) Then
                         Continue For
                     End If
+
+                    griglia.RowCount = j
 
                     griglia(j, 1).Text = zona.Nome
                     griglia(j, 2).Text = term_edificio.T1.ToString

@@ -125,6 +125,20 @@ Public Class WizardImpiantiZoneTests
         End Using
     End Sub
 
+    ' Emitters per zone on a unit of two zones, the second without an entry of its own: the grid has no blank row for it,
+    ' and saving it adds no entry without a zone.
+    <Fact>
+    Public Sub TerminaliSuZoneSenzaRigaVuotaPerLaZonaSenzaVoce()
+        Progetto(2)
+        ClGlobal.prog.IstanzaProprieta.gb_Zone(2).GUIDUI_ZR = ClGlobal.prog.IstanzaProprieta.gb_Zone(1).GUIDUI_ZR
+        Dim p As New ArchiviUI.ctrWizardImpianti_TerminaliSuZone With {.Terminali = New ArchiviUI.clWizardImpianti_TerminaliDiGeneratore From {
+            New Terminale("z1", Terminale.E_TERMINALE.pannello, Terminale.E_TERMINALE.radiatore)}}
+        GetType(ArchiviUI.ctrWizardImpianti_TerminaliSuZone).GetMethod("New_Load", NP).Invoke(p, Nothing)
+        Assert.Equal(1, DirectCast(p.Controls.Find("griglia", True)(0), Syncfusion.Windows.Forms.Grid.GridControl).RowCount)
+        GetType(ArchiviUI.ctrWizardImpianti_TerminaliSuZone).GetMethod("Registra", NP).Invoke(p, Nothing)
+        Assert.Equal({"z1"}, p.Terminali.Select(Function(t) t.guidZona))
+    End Sub
+
     ' A solar thermal system connected to the second boiler is shown on it again.
     <Fact>
     Public Sub SolareTermicoRiapertoSullaSuaCentrale()
