@@ -485,7 +485,16 @@ Public Class ctrWizardImpianti_Tuttaria
                 bValore = ClGlobal.edificio.CENTRALIZZATO_ACS
 
             Case 2
+                bValore = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And ClGlobal.edificio.CENTRALIZZATO_ACS
+
+            Case 3
                 bValore = ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+
+            Case 4
+                bValore = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And ClGlobal.edificio.CENTRALIZZATO_Raffrescamento
+
+            Case 5
+                bValore = ClGlobal.edificio.CENTRALIZZATO_Riscaldamento And ClGlobal.edificio.CENTRALIZZATO_Raffrescamento And ClGlobal.edificio.CENTRALIZZATO_ACS
 
         End Select
 

@@ -61,6 +61,26 @@ Public Class TuttariaCaldaieTests
         Assert.Equal(0.0F, gen.volServito)
     End Sub
 
+    ' A water heat pump of an all-air plant for heating and hot water, or for cooling only, in a building where just those
+    ' services are centralised: the plant may be shared out, as the building's settings say (it followed the cooling
+    ' setting for the first, the generator type for the second).
+    <Theory>
+    <InlineData(2, True, True, False)>
+    <InlineData(3, False, False, True)>
+    Public Sub Tuttaria_ripartibile_se_i_suoi_servizi_sono_centralizzati(servizi As Integer, riscaldamento As Boolean, acs As Boolean, raffrescamento As Boolean)
+        Archivio()
+        Dim d = Path.Combine(Path.GetTempPath(), "i110a_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        ClGlobal.prog = New clProgetto(d, True)
+        ClGlobal.prog.IstanzaProprieta.gb_numZone = 1
+        ClGlobal.edificio = New Edificio.Edificio(True) With {.CENTRALIZZATO_Riscaldamento = riscaldamento, .CENTRALIZZATO_ACS = acs, .CENTRALIZZATO_Raffrescamento = raffrescamento}
+        Dim gen As New ArchiviUI.clWizardImpianti_Generatore(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.Tuttaria) With {.Sistema = 1, .Servizi = servizi}
+        Dim pannello As New ArchiviUI.ctrWizardImpianti_Tuttaria With {.impianto = New ArchiviUI.clWizardImpianti, .generatoreDiCalore = gen}
+        pannello.new_load()
+        Assert.Equal(servizi, Campo(Of ComboBox)(pannello, "cmbServizi").SelectedIndex)
+        Assert.True(Campo(Of ComboBox)(pannello, "cmbRipartisci").Enabled)
+    End Sub
+
     ' A condensing boiler saved with the type the user picked in the type box it shows: that type is stored (the
     ' hidden biomass box's was).
     <Fact>
