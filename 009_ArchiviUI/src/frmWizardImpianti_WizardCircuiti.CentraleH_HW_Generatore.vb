@@ -63,7 +63,7 @@ Partial Public Class frmWizardImpianti_WizardCircuiti
                 End Select
             ElseIf tipoA = clWizardImpianti_Generatore.E_TIPO_GENERATORE.Cogeneratore _
             OrElse tipoA = clWizardImpianti_Generatore.E_TIPO_GENERATORE.Micro_cogeneratore Then
-                tipoA = clWizardImpianti_Generatore.E_TIPO_GENERATORE.ChillerReversibile
+                tipoA = clWizardImpianti_Generatore.E_TIPO_GENERATORE.Cogeneratore
             End If
 
             ' Recorded before any branch overwrites gen.Tf (some force 20/19 or 35/20), so

@@ -104,6 +104,32 @@ Public Class WizardImpiantiCircuitiTests
         End Using
     End Sub
 
+    ' The plant room's generator of a wizard generator taken from the archive, by its kind: a micro-cogenerator is
+    ' registered as cogeneration (it went the heat-pump way); a heat pump on water, for a boiler or as a heat pump, and a
+    ' heat-pump water heater as heat pumps (they went the cogenerator way, or wrote a row of no kind), the water heater
+    ' at 35/20.
+    <Fact> Sub Generatore_della_centrale_della_sua_categoria()
+        Progetto(1)
+        Dim acqua = ArchiviUI.clWizardImpianti_Generatore.E_SISTEMA_GENERAZIONE.PDCAcqua
+        Dim generatori = {New ArchiviUI.clWizardImpianti_Generatore(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.MicroCogenerazione) With {.idArchivio = 1},
+            New ArchiviUI.clWizardImpianti_Generatore(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.PDC) With {.idArchivio = 1, .Sistema = acqua},
+            New ArchiviUI.clWizardImpianti_Generatore(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.PDC) With {.idArchivio = 1, .Sistema = ArchiviUI.clWizardImpianti_Generatore.E_SISTEMA_GENERAZIONE.CaldaiaAcqua},
+            New ArchiviUI.clWizardImpianti_Generatore(ArchiviUI.clWizardImpianti_Generatori.E_GENERATORI.ScaldaAcquaPDC) With {.idArchivio = 1, .Sistema = acqua, .Tf = 50}}
+        Dim aggiungi = GetType(ArchiviUI.frmWizardImpianti_WizardCircuiti).GetMethod("CentraleH_HW_AggiungiGeneratore", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        Dim categorie As New List(Of String)
+        For Each gen In generatori
+            Assert.Equal(1, CInt(aggiungi.Invoke(Nothing, {gen, 0, 1, "ct", New Dictionary(Of String, String), New Dictionary(Of String, Single),
+                                                           New Dictionary(Of String, cl_Accumulo), New Dictionary(Of String, String)})))
+            Using cn = clHelperDBSqlCE.getConnection(Path.Combine(ClGlobal.folderTemp, "relazione.rel")), cmd = cn.CreateCommand()
+                cmd.CommandText = "SELECT Categoria FROM InfoListaGeneratori ORDER BY ID DESC"
+                categorie.Add(CType(CInt(cmd.ExecuteScalar()), clGeneratoreBase_XML.E_CATEGORIA_GENERATORE).ToString())
+            End Using
+        Next
+        Dim pdc = "POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE"
+        Assert.Equal({"COGENERAZIONE", pdc, pdc, pdc}, categorie)
+        Assert.Equal(35.0F, generatori(3).Tf)
+    End Sub
+
     ' A chiller with fan coils in a cooled zone, followed by a zone without cooling and without terminals: the second
     ' zone's cooling branch gets no emitter, not the fan coil of the zone before.
     <Fact> Sub Zona_senza_raffrescamento_non_prende_il_terminale_della_precedente()
