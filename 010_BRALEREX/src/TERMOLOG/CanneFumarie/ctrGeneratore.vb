@@ -586,9 +586,9 @@ Public Class ctrGeneratore
             Case Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.CALDAIA_RISCALDAMENTO, Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.CALDAIA_RISCALDAMENTO_SPECIFICO, _
                 Archivi.Elementi.Generatore.E_SISTEMA_GENERAZIONE.SOLO_ACQUA_CALDA
                 cmbTipoGeneratore.SelectedIndex = 13 'SCALDA ACQUA ALTA TEMPERATURA
+            Case Else
+                cmbTipoGeneratore.SelectedIndex = 0
         End Select
-
-        cmbTipoGeneratore.SelectedIndex = 0
 
         ' ON_OFF selects index 0 and every other value selects index 1.
         cmbModulante.SelectedIndex = IIf(EL.Funzionamento = Archivi.Elementi.Generatore.E_FUNZIONAMENTO.ON_OFF, 0, 1)
