@@ -20,6 +20,12 @@ Public Class AbachiPontiTermiciTests
         Assert.Equal(0.15, p._6_1_U_4(0.15, 18), 6)
     End Sub
 
+    ' Swiss abacus 3.4 I8 (unexcavated, no floor heating): at U sol 0,40 the last row (U 0,40) keeps falling like the rows above it.
+    <Fact> Sub I8_ultima_riga_continua_a_scendere()
+        Dim p As New PonteTermicoSvizzero
+        Assert.True(p._3_4_I8(0.4, 0.4) < p._3_4_I8(0.35, 0.4))
+    End Sub
+
     ' Lombardy abacus SER.008 (frame flush outside, wall insulated inside): a wall U of 0,2 is in range, 0,7 is not.
     <Fact> Sub SER_008_controlla_Upar_sui_limiti_della_parete()
         Dim errore As String = ""

@@ -44,7 +44,7 @@ Partial Public Class PonteTermicoSvizzero
         U_riga_3 = creaRiga(0.02, -0.08)
         U_riga_4 = creaRiga(0.01, -0.09)
         U_riga_5 = creaRiga(0.0, -0.09)
-        U_riga_6 = creaRiga(-0.02, -0.01)
+        U_riga_6 = creaRiga(-0.02, -0.1)
 
         Return CalcolaPSI(u_y, u_x, Uy, Ux, U_riga_1, U_riga_2, U_riga_3,
                           U_riga_4, U_riga_5, U_riga_6)
