@@ -101,6 +101,18 @@ Public Class PontiTermiciTests
         Assert.Single(esterne, Function(c) c.PuntoA.x = 0 AndAlso c.PuntoB.x = 0)
     End Sub
 
+    ' Wizard > corner of one wall whose layers include its insulation: the layers fill the whole wall, up to the
+    ' inner face where the inside conditions sit.
+    <Fact> Sub Angolo_di_parete_isolata_arriva_alla_faccia_interna()
+        Dim parete As New Opaca
+        parete.Materiali.Add(New Materiale With {.Nome = "Mattoni pieni", .GUID = Guid.NewGuid().ToString(), .Tipo = 2, .Lambda = 0.72, .Spessore = 250})
+        parete.Materiali.Add(New Materiale With {.Nome = "EPS", .GUID = Guid.NewGuid().ToString(), .Tipo = TipiStratigrafia.isolante, .Lambda = 0.035, .Spessore = 100})
+        Dim ponte = PonteTermicoFEMHelper.Crea_AngoloInternoEsterno(True, parete, 20, -5)
+        Dim faccia = ponte.CondizioniAlContorno.First(Function(c) c.Posizione = E_POSIZIONE.Interno).PuntoA.x
+        Assert.Equal(0.35, faccia, 6)
+        Assert.Equal(faccia, ponte.Poligoni.Max(Function(p) p.Punti(1).x), 6)
+    End Sub
+
     ' A month of the surface-condensation table keeps its name across a save and a reload.
     <Fact> Sub Mese_riletto_con_il_suo_nome()
         Dim m As New PonteTermicoFEM_DatiMese With {.Mese = "Gennaio", .Te = -1.5F}

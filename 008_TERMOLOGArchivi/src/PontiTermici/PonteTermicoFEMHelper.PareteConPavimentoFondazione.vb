@@ -452,9 +452,10 @@ Partial Public Class PonteTermicoFEMHelper
 #Region " AngoloInternoEsterno "
 
     ''' <summary>
-    ''' Builds a two-leg corner from the wall layers: each non-insulating layer becomes an L-shaped
-    ''' polygon. interno = True stacks the layers from last to first, False from first to last, and
-    ''' False also swaps interior and exterior in the boundary conditions and measuring lines.
+    ''' Builds a two-leg corner from the wall layers: each layer, insulation included, becomes an
+    ''' L-shaped polygon. interno = True stacks the layers from last to first, False from first to
+    ''' last, and False also swaps interior and exterior in the boundary conditions and measuring
+    ''' lines.
     ''' </summary>
     Public Shared Function Crea_AngoloInternoEsterno(interno As Boolean,
                                                      parete As Opaca,
@@ -500,42 +501,38 @@ Partial Public Class PonteTermicoFEMHelper
 
         Dim ess As Double
 
-        ' Insulating layers get no polygon and do not advance X, so the next layer starts where
-        ' the previous one ended and the corner has no gap.
+        ' Every layer, insulation included, gets a polygon and advances X, so the layers fill the
+        ' wall up to m, where the inner conditions and measuring lines sit.
         For j As Integer = i To i1 Step i2
 
-            If parete.Materiali(j).Tipo = TipiStratigrafia.isolante Then
-                Continue For
-            Else
-                Dim poligono As New PonteTermicoFEM_Poligono
-                ess = parete.Materiali(j).Spessore / millimetrid
+            Dim poligono As New PonteTermicoFEM_Poligono
+            ess = parete.Materiali(j).Spessore / millimetrid
 
-                'top della parete
-                poligono.Punti.Add(New PonteTermicoFEM_Punto(X, 0, "A"))
+            'top della parete
+            poligono.Punti.Add(New PonteTermicoFEM_Punto(X, 0, "A"))
 
-                X += ess
-                poligono.Punti.Add(New PonteTermicoFEM_Punto(X, 0, "B"))
+            X += ess
+            poligono.Punti.Add(New PonteTermicoFEM_Punto(X, 0, "B"))
 
-                Y2 -= ess
-                poligono.Punti.Add(New PonteTermicoFEM_Punto(X, Y2, "C"))
+            Y2 -= ess
+            poligono.Punti.Add(New PonteTermicoFEM_Punto(X, Y2, "C"))
 
 
-                poligono.Punti.Add(New PonteTermicoFEM_Punto(L_mensola, Y2, "D"))
-                poligono.Punti.Add(New PonteTermicoFEM_Punto(L_mensola, Y2 + ess, "E"))
+            poligono.Punti.Add(New PonteTermicoFEM_Punto(L_mensola, Y2, "D"))
+            poligono.Punti.Add(New PonteTermicoFEM_Punto(L_mensola, Y2 + ess, "E"))
 
-                poligono.Punti.Add(New PonteTermicoFEM_Punto(X - ess, Y2 + ess, "F"))
+            poligono.Punti.Add(New PonteTermicoFEM_Punto(X - ess, Y2 + ess, "F"))
 
-                poligono.Materiale = parete.Materiali.Item(j).Clone
-                poligono.Nome = parete.Nome
-                poligono.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
-                pntx.Poligoni.Add(poligono)
+            poligono.Materiale = parete.Materiali.Item(j).Clone
+            poligono.Nome = parete.Nome
+            poligono.Origine = PonteTermicoFEM_Poligono.E_ORIGINE_POLIGONO.WIZARD
+            pntx.Poligoni.Add(poligono)
 
-                'ma materiali interni che possono "deformare" l'area mesh della muratura
-                If ess > 0.01 Then
-                    area_min = Math.Min(area_min, ess)
-                End If
-                area_max = Math.Max(area_max, ess)
+            'ma materiali interni che possono "deformare" l'area mesh della muratura
+            If ess > 0.01 Then
+                area_min = Math.Min(area_min, ess)
             End If
+            area_max = Math.Max(area_max, ess)
         Next
 
         '«««««««««««««««««««««  PONTE  »»»»»»»»»»»»»»»»»»»»»
