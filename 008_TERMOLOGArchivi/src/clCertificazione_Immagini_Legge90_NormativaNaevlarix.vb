@@ -1184,6 +1184,7 @@ Imports TERMOLOG.Archivi.Edificio
             Risultati_SDF.boolUsoVettoreEnergetico2(clCombustibile.E_CATEGORIA.Rifiuti_solidi_urbani, hEHtotale) Then
 
             'riduzione impatti CO2
+            result = 0
             If Risultati_SDF.boolUsoVettoreEnergetico2(clCombustibile.E_CATEGORIA.Teleriscaldamento, hEHtotale) Then
                 result = Risultati_SDF.VettoreEnergetico_QuantitaAnnuaConsumata(clCombustibile.E_CATEGORIA.Teleriscaldamento, um)
             End If
