@@ -11,6 +11,7 @@ Public Class ctrUtilizzatore_Colonnina
     Public Event Aggiorna(ByVal sender As Object, ByVal e As EventArgs)
 
     Private pOggetto As Struttura
+    Private pEsci As Boolean
     Public ig1 As TERMOLOG.IG.IG
 
     Public Property Oggetto() As Struttura
@@ -57,7 +58,9 @@ Public Class ctrUtilizzatore_Colonnina
 
     Public Sub Registra()
         On Error Resume Next
-        If Oggetto Is Nothing Then Exit Sub
+        ' Mostra sets pEsci while it fills the controls, so the change events it fires do not
+        ' write the previous element's values into this one.
+        If Oggetto Is Nothing OrElse pEsci Then Exit Sub
 
         ig1.StrutturaCorrente = Oggetto
 
@@ -105,6 +108,7 @@ Public Class ctrUtilizzatore_Colonnina
         On Error Resume Next
 
         If Oggetto Is Nothing Then Exit Sub
+        pEsci = True
 
         txtNome.Text = Oggetto.Codice
 
@@ -120,14 +124,13 @@ Public Class ctrUtilizzatore_Colonnina
         txtCapacita.Text = Val(s(2))
         txtAutonomia.Text = Val(s(3))
         txtMedia.Text = Val(s(4))
-        ' Setting Checked or Value raises the change events, which call Registra with the controls
-        ' as filled up to that point.
+        ' Setting Checked or Value raises the change events; pEsci keeps their Registra from saving.
         chkFoto.Checked = IIf(Val(s(5)) = 1, True, False)
         cmbStato.Enabled = frmMain.ilProgetto.Sostenibilita_TipoIntervento
 
 
         NumericUpDown1.Value = Oggetto.Angolo
-
+        pEsci = False
 
     End Sub
     Public Function hafocus() As Boolean

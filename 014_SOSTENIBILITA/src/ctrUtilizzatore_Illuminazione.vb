@@ -6,6 +6,7 @@ Public Class ctrUtilizzatore_Illuminazione
     Public Event Chiudi(sender As Object, e As EventArgs)
 
     Dim pOggetto As Struttura
+    Dim pEsci As Boolean
 
     Public Event Aggiorna(sender As Object, e As EventArgs)
     Public Modificato As Boolean
@@ -55,7 +56,9 @@ Public Class ctrUtilizzatore_Illuminazione
 
         ' Any failing step is skipped and the next one runs, so a partial save is possible.
         On Error Resume Next
-        If Oggetto Is Nothing Then Exit Sub
+        ' Mostra sets pEsci while it fills the controls, so the change events it fires do not
+        ' write the previous element's values into this one.
+        If Oggetto Is Nothing OrElse pEsci Then Exit Sub
 
         ig1.StrutturaCorrente = Oggetto
         Oggetto.Codice = txtNome.Text
@@ -100,6 +103,7 @@ Public Class ctrUtilizzatore_Illuminazione
 
         On Error Resume Next
         If Oggetto Is Nothing Then Exit Sub
+        pEsci = True
 
         txtNome.Text = Oggetto.Codice
 
@@ -123,6 +127,7 @@ Public Class ctrUtilizzatore_Illuminazione
 
         cmbStato.Enabled = frmMain.ilProgetto.Sostenibilita_TipoIntervento <> eDMM_TipoLista.Stato_Originario
         chkRelamping.Enabled = frmMain.ilProgetto.Sostenibilita_TipoIntervento <> eDMM_TipoLista.Stato_Originario
+        pEsci = False
 
     End Sub
 

@@ -116,4 +116,36 @@ Public Class InterventiTests
                        Assert.True(p.Sostenibilita_SupAuto)
                    End Sub)
     End Sub
+
+    ' A charging point at 90° shown after one at 30° with the photo flag on: it keeps its 90° (it took the 30°).
+    <Fact>
+    Public Sub Colonnina_TieneLAngoloDopoUnAltra()
+        SuProgetto(Sub(p)
+                       Dim prima As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.COLONNINE) With {.Angolo = 30}
+                       prima.Proprietà.Dizionario = "-1;-1;0;0;0;1"
+                       Dim seconda As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.COLONNINE) With {.Angolo = 90}
+                       seconda.Proprietà.Dizionario = "-1;-1;0;0;0;0"
+                       Using c As New ctrUtilizzatore_Colonnina
+                           c.Oggetto = prima
+                           c.Oggetto = seconda
+                       End Using
+                       Assert.Equal(90.0F, seconda.Angolo)
+                   End Sub)
+    End Sub
+
+    ' Seven lamps shown after four lamps with the photovoltaic flag on: the seven are kept (the four were saved in).
+    <Fact>
+    Public Sub Illuminazione_TieneIlNumeroDopoUnAltra()
+        SuProgetto(Sub(p)
+                       Dim prima As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.ILLUMINAZIONE)
+                       prima.Proprietà.Dizionario = "8;-1;10;1;4;0;0"
+                       Dim seconda As New Struttura(Struttura.E_TIPO_OGGETTO_DISPERSIONI.ILLUMINAZIONE)
+                       seconda.Proprietà.Dizionario = "8;-1;10;0;7;0;0"
+                       Using c As New ctrUtilizzatore_Illuminazione
+                           c.Oggetto = prima
+                           c.Oggetto = seconda
+                       End Using
+                       Assert.Equal("7", seconda.Proprietà.Dizionario.Split(";"c)(4))
+                   End Sub)
+    End Sub
 End Class
