@@ -39,13 +39,13 @@ Partial Public Class Helper_gbXML
 
                         Select Case CType(objcor, Uvalue).unit
                             Case uValueUnitEnum.BtuPerHourSquareFtF
-                                Corr_U = 1
+                                Corr_U = 5.678263337
                             Case uValueUnitEnum.WPerSquareMeterK
-                                Corr_U = 3.154590745
+                                Corr_U = 1
                         End Select
 
-                        ' With this mapping a value of 2 in WPerSquareMeterK becomes 6.30918149
-                        ' and a value in BtuPerHourSquareFtF is kept unchanged.
+                        ' With this mapping a value of 2 in BtuPerHourSquareFtF becomes 11.356526674
+                        ' W/(m² K) and a value in WPerSquareMeterK is kept unchanged.
                         U = U * Corr_U
 
 
@@ -217,10 +217,10 @@ Partial Public Class Helper_gbXML
 
                     Select Case CType(objcor, Uvalue).unit
                         Case uValueUnitEnum.BtuPerHourSquareFtF
-                            ' This mapping is the reverse of the one for constructions: here 1
-                            ' BtuPerHourSquareFtF becomes 3.154590745 and WPerSquareMeterK is kept
+                            ' This mapping is the same as the one for constructions: here 1
+                            ' BtuPerHourSquareFtF becomes 5.678263337 and WPerSquareMeterK is kept
                             ' unchanged.
-                            Corr_U = 3.154590745
+                            Corr_U = 5.678263337
                         Case uValueUnitEnum.WPerSquareMeterK
                             Corr_U = 1
                     End Select

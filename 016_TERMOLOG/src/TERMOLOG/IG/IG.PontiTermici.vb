@@ -217,9 +217,9 @@ Partial Public Class IG
         clDati.AggiornaStrutture(pFolderTemp, progettoCorrente, Nothing)
     End Sub
     ''' <summary>
-    ''' Unlike AggiungiOrizzontale, this duplicate check ignores height: any horizontal bridge with
-    ''' the same two endpoints, in either order and within 0.01, stops the insert, whatever its H1
-    ''' or H2.
+    ''' Like AggiungiOrizzontale, this duplicate check looks at height: only a horizontal bridge with
+    ''' the same two endpoints, in either order and within 0.01, and the same height at each of them
+    ''' (H1 and H2, within 0.01) stops the insert.
     ''' </summary>
     Private Sub PontiTermici_AggiungiOrizzontale2(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal idDB As Integer, ByVal GUIDOpaca As String, ByVal gruppo As String, ByVal soffitto As Boolean, ByVal HDaTerra As Single, ByVal livello As Integer, ByVal H1 As Single, ByVal H2 As Single, ByVal versointerno As String, ByVal altriimp As List(Of String), Optional ByVal colore As Color = Nothing, Optional ByVal categoriaWizardPonti As Archivi.ElementiGrafici.Struttura.E_CATEGORIA_PONTE_WIZARD = 0)
         'nuova sub che permette di inserire ponti multipli nello stesso punto
@@ -245,7 +245,7 @@ Partial Public Class IG
                 xx2 = Math.Abs(xx2)
                 yy2 = Math.Abs(yy2)
 
-                If xx1 < 0.01F AndAlso yy1 < 0.01F AndAlso xx2 < 0.01F AndAlso yy2 < 0.01F Then
+                If xx1 < 0.01F AndAlso yy1 < 0.01F AndAlso xx2 < 0.01F AndAlso yy2 < 0.01F AndAlso Math.Abs(ponte.H1 - H1) <= 0.01F AndAlso Math.Abs(ponte.H2 - H2) <= 0.01F Then
                     'aggiunto già presente
                     Exit Sub
                 End If
@@ -260,7 +260,7 @@ Partial Public Class IG
                 xx2 = Math.Abs(xx2)
                 yy2 = Math.Abs(yy2)
 
-                If xx1 < 0.01F AndAlso yy1 < 0.01F AndAlso xx2 < 0.01F AndAlso yy2 < 0.01F Then
+                If xx1 < 0.01F AndAlso yy1 < 0.01F AndAlso xx2 < 0.01F AndAlso yy2 < 0.01F AndAlso Math.Abs(ponte.H1 - H2) <= 0.01F AndAlso Math.Abs(ponte.H2 - H1) <= 0.01F Then
                     'aggiunto già presente
                     Exit Sub
                 End If

@@ -1056,6 +1056,7 @@ Partial Public Class IG
                                 End If
 
                                 If ss Then
+                                    areaNet = areaStruttura
 
                                     areaStruttura_orrig = 0
                                     'PERC
