@@ -603,7 +603,7 @@ Partial Public Class IG
 
                             If fl = True Then Continue For 'Non ha senso associare linearmente alla finestra se ho già associato una cornice
 
-                            chiave = String.Format("{0}|{1}", Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA.ToString, clGlobal.prog.Wizard.IG_Ponti_Lucernari.ToString)
+                            chiave = String.Format("{0}|{1}", clProprietaProgetto.STRUTTURA_TIPO_STRUTTURA.SERRAMENTO.ToString, clGlobal.prog.Wizard.IG_Ponti_Lucernari.ToString)
                             Dim u As Archivi.clProprietaProgetto.STRUTTURA_STRUTTURE = clGlobal.prog.IstanzaProprieta.DizionarioStrutture(chiave)
 
                             Dim assoc As New Elementi.Finestra.E_ASSOCIAZIONE
