@@ -23,6 +23,8 @@ Public Module ServerCPM
     Private ReadOnly Sessioni As New Dictionary(Of String, Utente)
     Private ReadOnly Jobs As New Dictionary(Of String, JobState)
     Private ReadOnly itIT As New CultureInfo("it-IT")
+    ' When set, the MITE summary job fails with this message and no result.
+    Public ErroreMiTE As String
 
     Public Function Avvia(ByVal prefisso As String) As HttpListener
         Dim l As New HttpListener()
@@ -168,6 +170,11 @@ Public Module ServerCPM
                 d.Values.Document.Values(0).Data.Value = JsonConvert.SerializeObject(New With {.DocumentId = CStr(a(1)), .EstimateId = p.Preventivo.EstimateId, .IsMiTECalculation = False, .IsSafetyBurden = False}, Formatting.Indented)
                 Return d
             Case "EstimateCustomPropertiesSummaryReport"
+                If ErroreMiTE IsNot Nothing Then
+                    Dim fallito As New JobState With {.JobId = Guid.NewGuid.ToString, .Message = ErroreMiTE, .Result = Nothing}
+                    Jobs(fallito.JobId) = fallito
+                    Return fallito
+                End If
                 Dim doc As JObject = JObject.Parse(CStr(a(0)))
                 Dim p As PreventivoCloud = Preventivo(commesse, CStr(doc("EstimateId")))
                 Dim x As Commessa = commesse.Find(Function(y) y.Preventivi.Contains(p))

@@ -76,6 +76,22 @@ Public Class ComputiTests
         Assert.Equal(1100.0, HelperComputi.calcolaTotale("reimportato", d, Nothing), 3)
     End Sub
 
+    <Fact> Sub Computo_MITE_sul_cloud_con_calcolo_fallito_ripristina_i_raggruppatori()
+        Dim d = Cartella()
+        Directory.CreateDirectory(TERMOLOG.Strumenti.Programma.Folder_Log())
+        Dim c As New ctrCompilaComputo("Casa Verdi.trm", "Scenario 3|Finestre", d, System.Guid.NewGuid().ToString(), "", "", True) With {.noUI = True}
+        c.generaComputoDaTXT(Path.Combine(d, "Computo_CIC.txt"))
+        CPMServer.ServerCPM.ErroreMiTE = "Calcolo non riuscito"
+        Try
+            c.registraESincronizza(False)
+        Finally
+            CPMServer.ServerCPM.ErroreMiTE = Nothing
+        End Try
+        Dim t = clCPM.Token
+        Dim progetto = t.GetProgetti().Progetti.Single(Function(p) p.MnemonicId = "Casa Verdi")
+        Assert.Equal({"UNITÀ IMMOBILIARE", "TIPO INTERVENTO", "BONUS"}, t.GetRaggruppatori(progetto.ProjectId).Values.Select(Function(g) g.Description))
+    End Sub
+
     <Fact> Sub Listini_letti_dal_cloud()
         Assert.Equal({"Prezzario prova|DEI2024|L1|TRM"}, HelperComputi.caricaListini(True))
     End Sub

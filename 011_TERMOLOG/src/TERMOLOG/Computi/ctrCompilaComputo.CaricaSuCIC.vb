@@ -425,33 +425,33 @@ Partial Public Class ctrCompilaComputo
                                         status2.Value = 0
                                         status2.Text = "Aggiornamento cloud in corso..."
 
-                                        ' Cleared so that the inner loop does not see the
-                                        ' completed state of the upload job.
-                                        statoJob = Nothing
+                                        ' The MITE job has its own state, so the upload loop
+                                        ' still ends on the completed state of the upload job.
+                                        Dim statoMite As LOGICAL_STR_TeamSystem.CPM.JobState
                                         Do
                                             Threading.Thread.Sleep(1000)
-                                            statoJob = t.CheckJobState(stato2.JobId)
-                                            If statoJob Is Nothing Then
+                                            statoMite = t.CheckJobState(stato2.JobId)
+                                            If statoMite Is Nothing Then
                                                 logga("Errore calcolo totale mite (stato nullo)")
                                                 Exit Do
                                             Else
-                                                If statoJob.Message IsNot Nothing Then
+                                                If statoMite.Message IsNot Nothing Then
                                                     logga("Errore calcolo totale mite (stato.message nullo)")
                                                     Exit Do
                                                 Else
-                                                    If statoJob.Completed Then
+                                                    If statoMite.Completed Then
                                                         logga("Calcolo totale mite completato")
                                                         status2.Value = 100
                                                     Else
-                                                        status2.Value = statoJob.ProgressPercentage
-                                                        status2.Text = statoJob.Description
+                                                        status2.Value = statoMite.ProgressPercentage
+                                                        status2.Text = statoMite.Description
                                                     End If
                                                 End If
                                             End If
-                                        Loop While Not statoJob.Completed
+                                        Loop While Not statoMite.Completed
 
-                                        If Not IsNothing(statoJob.Result.risultati) Then
-                                            Dim riskult = statoJob.Result.risultatiJSON()
+                                        If statoMite IsNot Nothing AndAlso statoMite.Message Is Nothing AndAlso statoMite.Result IsNot Nothing AndAlso Not IsNothing(statoMite.Result.risultati) Then
+                                            Dim riskult = statoMite.Result.risultatiJSON()
                                             If Not IsNothing(riskult) AndAlso riskult.Count > 0 Then
                                                 logga("Scrivo su file i dati MITE appena calcolati")
                                                 Dim sw As StreamWriter
