@@ -5,7 +5,8 @@
 ' Protocol: POST <prefix><operation> with {"Sessione": "...", "Argomenti": [...]}, answer the result as JSON;
 ' a refused login or session gives 401.
 ' Start: mono CPMServer.exe [prefix], default http://127.0.0.1:8735/cpm/; on its input the desk types
-' "utente <licenza> <utente> <password>" or "listino <file.json>" ({"Catalogo": {...}, "Voci": [...]}).
+' "utente <licenza> <utente> <password>" or "listino <file.json>" ({"Catalogo": {...}, "Voci": [...]}),
+' or "mite <messaggio>" to make the MITE summary jobs fail with that message ("mite" alone ends it).
 Imports System.Globalization
 Imports System.Net
 Imports Newtonsoft.Json
@@ -287,6 +288,8 @@ Public Module ServerCPM
                 ElseIf a.Length >= 2 AndAlso a(0) = "listino" Then
                     Dim j As JObject = JObject.Parse(IO.File.ReadAllText(riga.Substring(8)))
                     AggiungiListino(j("Catalogo").ToObject(Of Catalogo)(), j("Voci").ToObject(Of Prodotti)())
+                ElseIf a(0) = "mite" Then
+                    ErroreMiTE = If(a.Length >= 2, riga.Substring(5), Nothing)
                 End If
             Catch ex As Exception
                 Console.WriteLine(ex.Message)
