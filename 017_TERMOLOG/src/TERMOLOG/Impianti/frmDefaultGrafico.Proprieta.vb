@@ -17,6 +17,6 @@ Partial Public Class frmDefaultGrafico
     ''' <summary>
     ''' pLista is made with the form: its constructor adds the objects to it.
     ''' </summary>
-    Private Property pLista As List(Of Object)
+    Private Property pLista As New List(Of Object)
 End Class
 End Namespace

@@ -162,6 +162,7 @@ Partial Public Class frmDefaultGrafico
             PanelGrafica.Refresh()
             If ClGlobal.impi.collOggetti(I).isVentilConvettore Then
                 Dim v As clVentilconvettore = ClGlobal.impi.collOggetti(I)
+                v.idDB = CInt(txtVent.Tag)
                 Me.Tag = v.GUID
                 v.readFromDB(v.idDB, Nothing)
                 v.GUID = Me.Tag
