@@ -127,4 +127,22 @@ Partial Public Class ContabilizzazioneFinestraTests
         End Using
     End Sub
 
+    ' Season (Spese > a season), central meters with direct accounting: the W meter's state shows in column 9 as a
+    ' drop-down of the states (the grid stopped at column 7, so the state could be neither seen nor changed).
+    <Fact>
+    Public Sub Stagione_StatoDelContatoreCentralizzatoSiVedeESiSceglie()
+        Dim sta As New Stagione With {.Nome = "Stagione 2025-2026", .Contabilizzazione = New RipartizioneSpese_Contabilizzazione}
+        sta.Contabilizzazione.TipoContab_ServizioW = RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta
+        sta.ContatoreCentralizzatoW.StatoContatore = LetturaContatoreCalore.E_STATO_CONTATORE.NonFunzionante
+        Using pannello As New ctrStagione
+            pannello.Stagione = sta
+            pannello.New_Load()
+            Dim g = CType(pannello.Controls.Find("gridContCent", True)(0), GridControl)
+            Assert.Equal(9, g.ColCount)
+            Assert.False(g.HideCols(9))
+            Assert.Equal("Guasto", g(2, 9).Text)
+            Assert.Equal(GridCellTypeName.ComboBox, g(2, 9).CellType)
+        End Using
+    End Sub
+
 End Class

@@ -128,7 +128,7 @@ Public Class ctrStagione
         Strumenti.Griglia.initGriglia(griglia, Me.BackColor, New BrushInfo(Color.WhiteSmoke))
         Strumenti.Griglia.GrigliaDefaultAlignRight(griglia)
         With griglia
-            .ColCount = E_COLONNA.Consumo
+            .ColCount = E_COLONNA.FuoriUso
             .Properties.RowHeaders = False
 
             .Item(0, E_COLONNA.Edificio).Text = "Edificio"
@@ -146,7 +146,7 @@ Public Class ctrStagione
             .Item(0, E_COLONNA.Consumo).Text = "Consumo"
             .ColStyles(E_COLONNA.Consumo).CellTipText = "Consumo totale"
             .Item(0, E_COLONNA.FuoriUso).Text = "Stato"
-            .ColStyles(E_COLONNA.Consumo).CellTipText = "Stato del contatore"
+            .ColStyles(E_COLONNA.FuoriUso).CellTipText = "Stato del contatore"
 
             .ColStyles(E_COLONNA.Edificio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
             .ColStyles(E_COLONNA.Servizio).HorizontalAlignment = Syncfusion.Windows.Forms.Grid.GridHorizontalAlignment.Left
@@ -168,6 +168,8 @@ Public Class ctrStagione
 
             ' The building column only makes sense for the per-building layout.
             .HideCols.Item(E_COLONNA.Edificio) = centralizzato
+            ' Column 8 (Vicino) has no header and nothing reads or writes it.
+            .HideCols.Item(E_COLONNA.Vicino) = True
 
             ' A central grid has three rows, H, W and C. Otherwise there are three rows per
             ' building.
@@ -251,6 +253,7 @@ Public Class ctrStagione
 
         gridContCent.Item(2, E_COLONNA.FuoriUso).Text = listaStatiContatore(Stagione.ContatoreCentralizzatoW.StatoContatore)
         gridContCent.Item(2, E_COLONNA.FuoriUso).Tag = Stagione.ContatoreCentralizzatoW.StatoContatore
+        MettiCombo(2)
 
         'Ripartizione centralizzato C (acqua fredda)
         gridContCent.Item(3, E_COLONNA.Servizio).Text = "Servizio C"
@@ -260,6 +263,7 @@ Public Class ctrStagione
         gridContCent.Item(3, E_COLONNA.Consumo).Text = Stagione.ContatoreCentralizzatoC.Qct.ToString("N2")
         gridContCent.Item(3, E_COLONNA.FuoriUso).Text = listaStatiContatore(Stagione.ContatoreCentralizzatoC.StatoContatore)
         gridContCent.Item(3, E_COLONNA.FuoriUso).Tag = Stagione.ContatoreCentralizzatoC.StatoContatore
+        MettiCombo(3)
 
         ' A service row is shown only when that service uses direct accounting.
         gridContCent.HideRows.Item(1) = Not Stagione.Contabilizzazione.TipoContab_ServizioH = Archivi.Contabilizzazione.RipartizioneSpese_Contabilizzazione.E_TIPO_CONTAB_GENERAZIONE.Diretta

@@ -128,15 +128,17 @@ Public Class ctrTermoregolazione_TerminaliDiPiano
                 btnValvolaTermostatica_Imposta_AppartamentoDx.Click, btnValvolaTermostatica_Imposta_CondominioSx.Click, _
                 btnValvolaTermostatica_Imposta_EdificioSx.Click, btnValvolaTermostatica_Imposta_AppartamentoSx.Click
         On Error Resume Next
+        ' The Sx items apply the head chosen on the left side, the Dx items the one on the right.
+        Dim lookup As TERMOLOG.Archivi.Lookup.LookupValvolaTermostatica = If(sender Is btnValvolaTermostatica_Imposta_CondominioSx OrElse sender Is btnValvolaTermostatica_Imposta_EdificioSx OrElse sender Is btnValvolaTermostatica_Imposta_AppartamentoSx, lookupValvolaSx, lookupValvolaDx)
         ' Select Case True runs the first Case whose test is true. The Sx and Dx items of each
         ' scope share one branch.
         Select Case True
             Case sender Is btnValvolaTermostatica_Imposta_CondominioDx, sender Is btnValvolaTermostatica_Imposta_CondominioSx
-                Imposta_ValvolaTermostatica(ctrRadiatore.E_IMPOSTA.CONDOMINIO, CType(sender, DevComponents.DotNetBar.Controls.ComboBoxEx))
+                Imposta_ValvolaTermostatica(ctrRadiatore.E_IMPOSTA.CONDOMINIO, lookup)
             Case sender Is btnValvolaTermostatica_Imposta_EdificioDx, sender Is btnValvolaTermostatica_Imposta_EdificioSx
-                Imposta_ValvolaTermostatica(ctrRadiatore.E_IMPOSTA.EDIFICIO, CType(sender, DevComponents.DotNetBar.Controls.ComboBoxEx))
+                Imposta_ValvolaTermostatica(ctrRadiatore.E_IMPOSTA.EDIFICIO, lookup)
             Case sender Is btnValvolaTermostatica_Imposta_AppartamentoDx, sender Is btnValvolaTermostatica_Imposta_AppartamentoSx
-                Imposta_ValvolaTermostatica(ctrRadiatore.E_IMPOSTA.APPARTAMENTO, CType(sender, DevComponents.DotNetBar.Controls.ComboBoxEx))
+                Imposta_ValvolaTermostatica(ctrRadiatore.E_IMPOSTA.APPARTAMENTO, lookup)
         End Select
     End Sub
 
@@ -368,17 +370,18 @@ Public Class ctrTermoregolazione_TerminaliDiPiano
 
     ''' <summary>
     ''' Copies the selected head's brand, model, type and ID onto every radiator in the chosen
-    ''' scope.
+    ''' scope; the scope is found from the radiator on the lookup's own side.
     ''' </summary>
-    Private Sub Imposta_ValvolaTermostatica(ByVal come As ctrRadiatore.E_IMPOSTA, ByVal combo As DevComponents.DotNetBar.Controls.ComboBoxEx)
+    Private Sub Imposta_ValvolaTermostatica(ByVal come As ctrRadiatore.E_IMPOSTA, ByVal lookup As TERMOLOG.Archivi.Lookup.LookupValvolaTermostatica)
         On Error Resume Next
 
         Dim id As Integer
+        Dim v As TERMOLOG.Archivi.Elementi.clValvolaTermostatica = lookup.ValvolaTermostaticaSelezionato
         ' With no selection, id stays 0.
-        If Not combo.SelectedItem Is Nothing Then
-            id = CType(combo.SelectedItem, TERMOLOG.Archivi.clInfoBaseOggetto).idDB
+        If Not v Is Nothing Then
+            id = lookup.ID
         End If
-        Dim s As String = GetGUIDToCheck(come, CType(Me.cmbRadSX.SelectedItem, Radiatore).GUID)
+        Dim s As String = GetGUIDToCheck(come, CType(If(lookup Is Me.lookupValvolaSx, Me.cmbRadSX, Me.cmbRadDX).SelectedItem, Radiatore).GUID)
 
         Dim r As Radiatore
         ' CONDOMINIO has no filter and updates every radiator in every building. EDIFICIO and
@@ -391,9 +394,9 @@ Public Class ctrTermoregolazione_TerminaliDiPiano
 
                 For Each amb As Ambiente In a.Ambienti
                     For Each r In amb.Radiatori
-                        r.TestinaTermostatica.Marca = CType(combo.SelectedItem, TERMOLOG.Archivi.clInfoBaseOggetto).Marca
-                        r.TestinaTermostatica.Modello = CType(combo.SelectedItem, TERMOLOG.Archivi.clInfoBaseOggetto).Modello
-                        r.TestinaTermostatica.Tipo = CType(combo.SelectedItem, TERMOLOG.Archivi.clInfoBaseOggetto).Nome
+                        r.TestinaTermostatica.Marca = v.Marca
+                        r.TestinaTermostatica.Modello = v.Modello
+                        r.TestinaTermostatica.Tipo = v.Tipo
                         r.TestinaTermostatica.IDDB = id
                     Next
                 Next
