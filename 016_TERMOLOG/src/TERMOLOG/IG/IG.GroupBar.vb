@@ -104,6 +104,11 @@ Namespace TERMOLOG.IG
                 If GroupBarDestra.GroupBarItems.Contains(GroupBarItemInserisci) Then
                     GroupBarDestra.GroupBarItems.Remove(GroupBarItemInserisci)
                 End If
+                ' Without the Insert item the items after it move up one place.
+                GROUP_INSERISCI = -1
+                GROUP_PROPRIETA = 5
+                GROUP_VISUALIZZA = 6
+                GROUP_RISULTATI = 7
             Else
                 ExpandablePanelElemento.Height = 145
 

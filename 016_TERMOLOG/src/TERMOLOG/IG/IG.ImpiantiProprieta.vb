@@ -510,7 +510,6 @@ Partial Public Class IG
                     'sono nel livello corrente
                     If pImpianto.collOggetti.Item(k).isTubo OrElse pImpianto.collOggetti.Item(k).isAdduzione Then
                         For idxP As Integer = 0 To pImpianto.collOggetti.Item(k).istanzaDisegno.Punti.Count - 1
-                            If k = idxP Then Continue For
                             Dim p As PointF = pImpianto.collOggetti.Item(k).istanzaDisegno.Punti.Item(idxP)
                             If Abs(p.X - x) < tolleranza AndAlso Abs(p.Y - y) < tolleranza Then
                                 ' Only one undo entry is pushed, however many vertices move.

@@ -232,7 +232,7 @@ Partial Public Class IG
                 Case Keys.F
                     Me.GroupBarDestra.SelectedItem = GROUP_VISUALIZZA
                 Case Keys.R
-                    Me.GroupBarDestra.SelectedItem = 8
+                    Me.GroupBarDestra.SelectedItem = GROUP_RISULTATI
                 Case Keys.K
                     Me.GroupBarDestra.SelectedItem = 9
                 Case Keys.V

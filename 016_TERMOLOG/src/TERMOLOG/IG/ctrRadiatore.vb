@@ -229,9 +229,10 @@ Public Class ctrRadiatore
             Me.Tag = Oggetto.GUID
             Oggetto.readFromDB(id, Nothing)
             Oggetto.GUID = CType(Me.Tag, String)
-            ' Changing Checked raises CheckedChanged, which runs Registra and copies the current
-            ' control values over the fields just read.
-            chkImponiPasso.Checked = Oggetto.PezzoUnico
+            ' The controls are refilled from the record through Mostra, which keeps Registra from
+            ' copying the old control values over the fields just read.
+            Oggetto.ImponiPasso = Oggetto.PezzoUnico
+            Mostra()
         End If
     End Sub
     ''' <summary>
@@ -254,6 +255,7 @@ Public Class ctrRadiatore
         On Error Resume Next
         ' selItem starts as an empty item that is not in the list. If no stored id matches,
         ' SelectedItem finds nothing, and the first entry is chosen below.
+        cmbValvole.Items.Clear()
         Dim selItem As New Strumenti.clElementoCombo
         Dim elencoValvole As New Archivi.Elementi.clCollezioneValvoleTermostatiche
         elencoValvole.readFromDB(Nothing, "", " ASC", 0)
@@ -275,6 +277,7 @@ Public Class ctrRadiatore
 
     Private Sub RiempiListaDetentori_PerRadiatore()
         On Error Resume Next
+        cmbDetentori.Items.Clear()
         Dim selItem As New Strumenti.clElementoCombo
         Dim elencoDetentori As New clCollezioneValvoleDetentori
         elencoDetentori.readFromDB(Nothing, "", " ASC", 0)
