@@ -82,4 +82,23 @@ Public Class ApeCatastaliBonusCilasTests
         End Using
     End Sub
 
+    ''' <summary>Replacing 30 m² of vertical wall and 10 m² of vertical window on 100 m² counts the wall, not the window, as opaque.</summary>
+    <Fact> Sub Congruita_muro_verticale_opaco_finestra_no()
+        Dim d = Cartella()
+        Dim ui As New Edificio.UnitàImmobiliare("U") With {.GUID = "u1", .Superficie_2013 = 100}
+        ClGlobal.edificio.UnitàImmobiliari.Add(ui)
+        Dim muro As New clProprietaProgetto.STRUTTURA_STRUTTURE With {.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.MURATURA_VERTICALI, .id = 1}
+        Dim fin As New clProprietaProgetto.STRUTTURA_STRUTTURE With {.Tipo = clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA_VERTICALI, .id = 1}
+        ClGlobal.prog.IstanzaProprieta.gb_Strutture = {Nothing, muro, fin}
+        ClGlobal.prog.IstanzaProprieta.gb_numStrutture = 2
+        Dim scenario As New Scenario("S", d)
+        scenario.Sostituzioni.Add(New Sostituzione With {.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUZIONE, .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.MURATURE_VERTICALI, .IdPrima = 1, .Area = 30})
+        scenario.Sostituzioni.Add(New Sostituzione With {.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.SOSTITUZIONE, .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.FINESTRE_VERTICALI, .IdPrima = 1, .Area = 10})
+        Dim c As New Termolog.BonusFiscali.clCongruitàIntervento
+        c.PreparaPerVerifica("u1", scenario)
+        Assert.Equal({True, False}, c.CongruitàStrutture.Select(Function(x) x.IsOpaca).ToArray)
+        Assert.Equal(30.0, c.PercentualeInterventoOpache, 3)
+        Assert.Equal("Intervento trainante", c.GetTipoInterventoOpache)
+    End Sub
+
 End Class

@@ -226,10 +226,10 @@ Public Class clCongruitàIntervento
                                 Select Case .TipoStruttura
                                     Case Sostituzione.E_TIPO_STRUTTURAS.MURATURE_VERTICALI
                                         strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.MURATURA_VERTICALI, .IdPrima, Nothing)
-                                        _isTerra = False
+                                        _isTerra = True
                                     Case Sostituzione.E_TIPO_STRUTTURAS.FINESTRE_VERTICALI
                                         strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.FINESTRA_VERTICALI, .IdPrima, Nothing)
-                                        _isTerra = True
+                                        _isTerra = False
                                     Case Sostituzione.E_TIPO_STRUTTURAS.VETRATE_VERTICALI
                                         strut = ClGlobal.prog.IstanzaProprieta.RecuperaStruttura(clProprietaProgetto.E_TIPO_STRUTTURA.VETRATA, .IdPrima, Nothing)
                                         _isTerra = False
