@@ -1420,7 +1420,7 @@ finito:
             nestedGroupNames.Clear()
             NestedGroupName = New System.Collections.DictionaryEntry("CancellaBarriere", String.Empty)
             nestedGroupNames.Add(NestedGroupName)
-            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) Then
+            If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Barriere) Then
                 ds.Tables("CancellaBarriere").Rows.Add(m.Interventi(TipoInterventoMassimale.Barriere).CostoComplessivo.ToString("N2"))
             End If
             wordDocument.MailMerge.ExecuteNestedGroup(ds, nestedGroupNames)
