@@ -1391,9 +1391,8 @@ finito:
             nestedGroupNames.Add(NestedGroupName)
             If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) Then
                 ' The charging-point cost goes to the 2020 table when DataDIA is before 31 Dec
-                ' 2020 and to the later table when after. The literal is month/day in VB
-                ' regardless of culture. A DataDIA of exactly midnight on that day fills neither,
-                ' and both regions are removed.
+                ' 2020 and to the later table otherwise. The literal is month/day in VB
+                ' regardless of culture. A DataDIA of exactly midnight on that day counts as later.
                 If ClGlobal.prog.DataDIA < #12/31/2020# Then
                     ds.Tables("CancellaColonnine2020").Rows.Add("", m.Interventi(TipoInterventoMassimale.Colonnine).CostoComplessivo.ToString("N2"))
                 End If
@@ -1407,7 +1406,7 @@ finito:
             NestedGroupName = New System.Collections.DictionaryEntry("CancellaColonnine", String.Empty)
             nestedGroupNames.Add(NestedGroupName)
             If m.InterventoPresenteIgnoraCosto(TipoInterventoMassimale.Colonnine) Then
-                If ClGlobal.prog.DataDIA > #12/31/2020# Then
+                If ClGlobal.prog.DataDIA >= #12/31/2020# Then
                     ds.Tables("CancellaColonnine").Rows.Add("", m.Interventi(TipoInterventoMassimale.Colonnine).CostoComplessivo.ToString("N2"))
                 End If
             End If
