@@ -96,7 +96,7 @@ Partial Public Class clStampaAsseverazione
 
         Dim wordDoc As New Syncfusion.DocIO.DLS.WordDocument
 
-        wordDoc.Open(_docOut, Syncfusion.DocIO.FormatType.Doc)
+        wordDoc.Open(_docOut, Syncfusion.DocIO.FormatType.Docx)
 
         ' RemoveEmptyGroup is what hides optional sections. A group merged with a table that has
         ' zero rows is removed from the document, so every "Cancella" group below is merged either

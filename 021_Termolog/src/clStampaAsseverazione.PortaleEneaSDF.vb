@@ -72,8 +72,8 @@ Partial Public Class clStampaAsseverazione
         verifiche_STRUTTURE.PreparaPerVerifica()
 
         Dim wordDocument As New WordDocument
-        ' The copy is opened in the binary Doc format.
-        wordDocument.Open(NomeFileWord, Syncfusion.DocIO.FormatType.Doc)
+        ' The copy is opened in the Docx format.
+        wordDocument.Open(NomeFileWord, Syncfusion.DocIO.FormatType.Docx)
         ' Merging relies on RemoveEmptyGroup. A group merged with no rows is removed from the
         ' document, and one merged with at least one row is kept. Every "Cancella*" group below
         ' uses this: one placeholder row keeps a section, and no row drops it.

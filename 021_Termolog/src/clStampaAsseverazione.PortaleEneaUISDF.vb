@@ -101,7 +101,7 @@ Partial Public Class clStampaAsseverazione
 
         Dim doc As New Syncfusion.DocIO.DLS.WordDocument
 
-        doc.Open(newfilename, Syncfusion.DocIO.FormatType.Doc)
+        doc.Open(newfilename, Syncfusion.DocIO.FormatType.Docx)
         ' With RemoveEmptyGroup on, a group merged with zero rows is deleted from the document
         ' together with its region, while a group merged with one row stays. Every "Cancella"
         ' group below relies on this: one empty row keeps a section, no rows removes it.
