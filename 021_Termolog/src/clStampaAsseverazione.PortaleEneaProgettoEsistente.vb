@@ -56,7 +56,7 @@ Partial Public Class clStampaAsseverazione
 		valRisparmioTotImpianto = pScenarioSelezionatoDallUtente.RisparmioSemplificato(ClGlobal.edificio.GUID)(2)
 		params.Add("RisparmioTotImpianto")
 		values.Add(valRisparmioTotImpianto)
-		params.Add("NumGen")
+		params.Add("NumeroColonnine")
 		values.Add(progettoIntervento.InterventiProgetto.NumeroColonnine.ToString)
 		docAse.MailMerge.Execute(params.ToArray(), values.ToArray())
 		docAse.Save(NomeFileOutput)

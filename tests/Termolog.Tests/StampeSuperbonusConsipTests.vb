@@ -67,4 +67,24 @@ Public Class StampeSuperbonusConsipTests
         Assert.True(File.Exists(Termolog.BonusFiscali.clIstanzaDetrazioni.RecuperaNomeXML(d, scenario.GUID)))
     End Sub
 
+    <Fact> Sub Portale_Enea_da_progetto_esistente_stampa_generatori_e_colonnine_nei_propri_campi()
+        Dim d = Cartella()
+        Dim intervento As New clProgetto(TERMOLOG.Strumenti.Programma.Folder_Temp2) With {.SuperBonus = True, .InterventiProgetto = New clInterventi With {.NumeroColonnine = 3}}
+        intervento.Salva()
+        Dim scenario As New Scenario(Guid.NewGuid().ToString(), d) With {.TipoDiIntervento = Scenario.E_TIPO_REN.PROGETTO}
+        scenario.RisparmioSemplificato = New Dictionary(Of String, Single()) From {{ClGlobal.edificio.GUID, New Single() {1, 0, 2, 0, 0, 0}}}
+        ' the building part printed by the linked project, with the generators' and charging points' fields
+        Dim parte As New Syncfusion.DocIO.DLS.WordDocument
+        parte.AddSection().Body.AddParagraph().AppendField("NumGen", Syncfusion.DocIO.FieldType.FieldMergeField)
+        parte.LastSection.Body.AddParagraph().AppendField("NumeroColonnine", Syncfusion.DocIO.FieldType.FieldMergeField)
+        parte.Save(Path.Combine(d, "Stampa_asseverazione_ENEA_" & scenario.GUID & ".docx"))
+        Try
+            Dim stampato = New Termolog.clStampaAsseverazione().StampaPortaleEnea(scenario)
+            ' the generators' count is not computed on this path; the charging points come from the linked project
+            Assert.Equal({"-", "3"}, New Syncfusion.DocIO.DLS.WordDocument(stampato).GetText().Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries))
+        Finally
+            File.Delete(clProgetto.nomeFileXML(TERMOLOG.Strumenti.Programma.Folder_Temp2))
+        End Try
+    End Sub
+
 End Class
