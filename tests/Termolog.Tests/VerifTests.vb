@@ -656,4 +656,23 @@ Public Class VerifTests
         End Using
     End Sub
 
+    ''' <summary>The D.Lgs. 199 analysis of a failed photovoltaic check for a unit that no panel serves advises installing one
+    ''' (the label no longer stays on its placeholder).</summary>
+    <Fact>
+    Public Sub Dlgs199_AnalisiFotovoltaicoSenzaPannelliConsigliaDiInstallarli()
+        NuovoProgetto()
+        ClGlobal.edificio = New Edificio.Edificio(True)
+        Dim ui = ClGlobal.edificio.UnitàImmobiliari(0).GUID
+        Dim phv As New clVerifica With {.VerificaRichiesta = True}
+        phv.ElementiVerificati.Add(New clElementoVerificato With {.Valore = 0, .Limite = 3, .Verificato = False, .VerificaOK = True})
+        Using c As New ctrAnalisiVerifiche_Dlgs199 With {
+            .Dlgs_QrW = New Dictionary(Of String, clVerifica) From {{ui, New clVerifica}},
+            .Dlgs_QrGL = New Dictionary(Of String, clVerifica) From {{ui, New clVerifica}},
+            .Dlgs_Epi = New Dictionary(Of String, clVerifica) From {{ui, New clVerifica}},
+            .Dlgs_Phv = New Dictionary(Of String, clVerifica) From {{ui, phv}}}
+            c.New_Load()
+            Assert.Contains("non è servita da un impianto solare fotovoltaico", c.Controls.Find("lblTestoSoluzione", True).Single.Text)
+        End Using
+    End Sub
+
 End Class

@@ -894,9 +894,8 @@ Public Class ctrAnalisiVerifiche_Dlgs199
 
     Private Sub CercaSoluzionePhv()
         Dim guid As String = GUID_UI
-        ' There is no On Error here. If there are no elements, or GetPhvVerifica returns Nothing,
-        ' the exception reaches the Catch in CercaSoluzione. The label then stays at the
-        ' placeholder text with code "Phv0".
+        ' There is no On Error here. If there are no elements, the exception reaches the Catch in
+        ' CercaSoluzione. The label then stays at the placeholder text with code "Phv0".
         Dim vrf As clElementoVerificato = Dlgs_Phv(guid).ElementiVerificati(0)
 
         SetMessaggioPhv(0)
@@ -904,6 +903,10 @@ Public Class ctrAnalisiVerifiche_Dlgs199
         Dim kpv As Single
         Dim fotovoltaici As Archivi.cl_CollezioneSolareFotovoltaico = ClGlobal.edificio.Get_SolariFotovoltaici_Attivi("STATODIFATTO", False)
         Dim phv As Archivi.Solare.clSolarePhv = GetPhvVerifica(fotovoltaici)
+        If phv Is Nothing Then
+            SetMessaggioPhv(4)
+            Exit Sub
+        End If
 
         ' The value named kpv is passed as the minimum panel area, and spi as the minimum
         ' peak-power factor. With Limite 6, dblEffPannello 0.2 and AreaTotaleCaptazione 20, the
@@ -993,6 +996,9 @@ Public Class ctrAnalisiVerifiche_Dlgs199
             Case 3
                 ' The count covers all units of the building, not just those listed in cmbUI.
                 SetMessaggioPhv3(superficie, potenza, SLorda, area, ClGlobal.edificio.UnitàImmobiliari.Count)
+            Case 4
+                ' No photovoltaic panel serves the unit: the same text as QrW7.
+                SetMessaggioQrW7()
         End Select
     End Sub
     Private Sub SetMessaggioPhv1(superficie As Single, potenza As Single, SLorda As Single, area As Single)
