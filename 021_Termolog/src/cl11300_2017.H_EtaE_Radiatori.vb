@@ -49,7 +49,7 @@ Partial Public Class cl11300_2017
 
         Select Case Ram_H.enum_Descrizione_Minore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -86,7 +86,7 @@ Partial Public Class cl11300_2017
             sb.Append("Correzione 'radiatori su parete esterna isolata' rispetto alla T mandata al terminale: ")
             sb.AppendLine(Ram_H.outEMI.correzione_Tmandata)
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -213,7 +213,7 @@ Partial Public Class cl11300_2017
         ' position is one of three: piano_terra, piano_altro or piano_sottotetto.
         Select Case Ram_H.enum_Descrizione_Maggiore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
@@ -755,8 +755,8 @@ Partial Public Class cl11300_2017
 
       ' Final value = table value (times f_emb for panel types), plus the reflective-wall
       ' correction, minus the external-wall and flow-temperature corrections. Example: radiators
-      ' on internal walls at Pcalcolo give 0.98. With both checks set and Teta_f_des = 70 the
-      ' result is 0.98 + 0.01 - 0.04 - 0.01 = 0.94.
+      ' on an insulated external wall at Pcalcolo give 0.98. With both checks set and
+      ' Teta_f_des = 70 the result is 0.98 + 0.01 - 0.04 - 0.01 = 0.94.
       eta = eta + Ram_H.outEMI.correzione_PareteRiflettente
       eta = eta - Ram_H.outEMI.correzione_PareteEsterna
       eta = eta - Ram_H.outEMI.correzione_Tmandata

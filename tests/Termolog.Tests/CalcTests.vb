@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports TERMOLOG.Archivi
 Imports Xunit
 
@@ -177,6 +178,29 @@ Public Class CalcTests
         ' mean load 362.88 MJ / 2.4192 Ms = 150 W: 100 W (2/3) to the first, the rest to the second
         Assert.Equal(241.92, z.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C("SI1").Qprimo(1), 2)
         Assert.Equal(120.96, z.coll_OUT_PerOgni_SI_H_2013.FindBy_GUID_SI_H_C("SI2").Qprimo(1), 2)
+    End Sub
+
+    Private Const Tutti As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Calcolo() As Termolog.cl11300_2017
+        Dim d = Cartella()
+        Return New Termolog.cl11300_2017(String.Empty, New Edificio.Edificio(True), New clProgetto(d, True), d, ClGlobal.E_COSA_CALCOLO.Legge90_STATO_DI_FATTO)
+    End Function
+
+    ''' <summary>Emission efficiency of radiators at the lowest load class, with a non-insulated wall (-0.04) and flow at
+    ''' 85 °C (-0.02): the wall and flow corrections go to the radiators on an insulated external wall (0.98 under 4 m,
+    ''' 0.96 on a ground floor above), none to those on an internal wall (0.96).</summary>
+    <Fact> Sub Emissione_radiatori_su_parete_esterna_isolata_con_le_sue_correzioni()
+        Dim calc = Calcolo()
+        Dim eta = Function(r As cl_Ramificazione_H)
+                      r.check2 = True
+                      r.Teta_f_des = 85
+                      GetType(Termolog.cl11300_2017).GetMethod("Epix5_H_function_EtaE_Ramificazione", Tutti).Invoke(calc, {r})
+                      Return r.outEMI.Eta_e
+                  End Function
+        Assert.Equal(0.92, eta(New cl_Ramificazione_H("SI1") With {.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_esterna_isolata}), 6)
+        Assert.Equal(0.96, eta(New cl_Ramificazione_H("SI1") With {.enum_Descrizione_Minore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hminore4.Radiatori_su_parete_interna}), 6)
+        Assert.Equal(0.9, eta(New cl_Ramificazione_H("SI1") With {.LocaliHMinore4m = False, .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013}), 6)
     End Sub
 
 End Class
